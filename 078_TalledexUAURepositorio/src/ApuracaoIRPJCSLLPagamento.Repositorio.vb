@@ -1071,9 +1071,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLPagamento
 
     Public Function GetInfoData() As ApuracaoIRPJCSLLPagamentoInfo
         Dim objApuracaoIRPJCSLLPagamentoInfo As New ApuracaoIRPJCSLLPagamentoInfo()
-        ' Fields are read unless the cursor is at both BOF and EOF, which is the empty-set
-        ' case. An empty set yields an Info whose fields keep their default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read unless the cursor is at BOF or EOF, where there is no current
+        ' row, as in an empty set. Then the Info's fields keep their default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objApuracaoIRPJCSLLPagamentoInfo.NumAic_aicp = Me.NumAic_aicp
             objApuracaoIRPJCSLLPagamentoInfo.Tipo_aicp = Me.Tipo_aicp

@@ -1164,9 +1164,9 @@ End Sub
 Public Function GetInfoData() As ArquivoVinculadoInfo
     Dim objArquivoVinculadoInfo As ArquivoVinculadoInfo = New ArquivoVinculadoInfo
 
-    ' The info object is filled only if the cursor is not at both BOF and EOF. For an empty set
-    ' every field keeps its default value.
-    If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+    ' The info object is filled only if the cursor is at neither BOF nor EOF. With no current
+    ' row, as in an empty set, every field keeps its default value.
+    If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
         objArquivoVinculadoInfo.Num_arq = Me.Num_arq
         objArquivoVinculadoInfo.Identificador_arq = Me.Identificador_arq
         If Me.IsColumnNull("Empresa_arq") Then

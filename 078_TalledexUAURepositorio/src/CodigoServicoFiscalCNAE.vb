@@ -650,9 +650,9 @@ Public MustInherit Class _CodigoServicoFiscalCNAE
 
     Public Function GetInfoData() As CodigoServicoFiscalCNAEInfo
             Dim objCodigoServicoFiscalCNAEInfo As CodigoServicoFiscalCNAEInfo = New CodigoServicoFiscalCNAEInfo
-        ' An empty recordset is at EOF and BOF together. In that case the Info object comes back
-        ' with every field at its default.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' With no current row, at EOF or BOF as in an empty recordset, the Info object comes
+        ' back with every field at its default.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objCodigoServicoFiscalCNAEInfo.NumCsf_csfc = Me.NumCsf_csfc
 		    objCodigoServicoFiscalCNAEInfo.CodigoAec_csfc = Me.CodigoAec_csfc
 		    objCodigoServicoFiscalCNAEInfo.PorcBaseCalculoINSS_csfc = Me.PorcBaseCalculoINSS_csfc

@@ -1729,14 +1729,14 @@ Public Sub Delete(ByVal objCodigoServicoFiscalPrefeituraInfo As CodigoServicoFis
 End Sub
 
 ''' <summary>
-''' Copies the current row into a new info object. With no rows, where BOF and EOF are both
-''' true, the object comes back with default values.
+''' Copies the current row into a new info object. With no current row, where BOF or EOF is
+''' true (as with no rows), the object comes back with default values.
 ''' </summary>
 Public Function GetInfoData() As CodigoServicoFiscalPrefeituraInfo
 
     Dim objCodigoServicoFiscalPrefeituraInfo As New CodigoServicoFiscalPrefeituraInfo
 
-    If Not ((Me.DefaultView.EOF = True) And (Me.DefaultView.BOF = True)) Then
+    If Not ((Me.DefaultView.EOF = True) Or (Me.DefaultView.BOF = True)) Then
 
         objCodigoServicoFiscalPrefeituraInfo.NumCsf_csfp = Me.NumCsf_csfp
         objCodigoServicoFiscalPrefeituraInfo.NumCid_csfp = Me.NumCid_csfp

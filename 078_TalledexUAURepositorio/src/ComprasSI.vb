@@ -1624,9 +1624,9 @@ Throw New ExceptionValoresInvalidos("", campos)
 	Public Function GetInfoData() As ComprasSIInfo
 
 		Dim objComprasSIInfoData As New ComprasSIInfo
-		' Fields are copied unless EOF and BOF are both true, which in ADO marks an empty
-		' recordset. Otherwise the returned object carries only default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless EOF or BOF is true, which in ADO means there is no
+		' current row. Then the returned object carries only default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objComprasSIInfoData.Sequencia_csi = Me.Sequencia_csi
 			objComprasSIInfoData.Empresa_csi = Me.Empresa_csi

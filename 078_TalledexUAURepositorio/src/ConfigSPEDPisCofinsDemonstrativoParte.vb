@@ -1493,12 +1493,12 @@ End Sub
 #Region "GetInfoData"
 Public Function GetInfoData() As ConfigSPEDPisCofinsDemonstrativoParteInfo
 
-    ' The info is returned with its defaults only when BOF and EOF are both set, which ADO
-    ' reports for an empty recordset. Otherwise the fields are read from the current row.
+    ' The info is returned with its defaults when BOF or EOF is set, that is, when there is no
+    ' current row, as in an empty recordset. Otherwise the fields are read from the current row.
     Dim objConfigSPEDPisCofinsDemonstrativoParteInfo As New ConfigSPEDPisCofinsDemonstrativoParteInfo()
 
     ' Caso não tenha achado o registro é passado um objeto info vazio (o que contém null´s como valores)
-    If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = True AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = True) Then
+    If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = True OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = True) Then
     
   	objConfigSPEDPisCofinsDemonstrativoParteInfo.NumCspc_cdemp = Me.NumCspc_cdemp 
   	objConfigSPEDPisCofinsDemonstrativoParteInfo.CodigoDem_cdemp = Me.CodigoDem_cdemp 

@@ -1156,9 +1156,9 @@ End Class
     Public Function GetInfoData() As ConfigSpedPisCofinsTrasfBcoInfo
         Dim objConfigSpedPisCofinsTrasfBcoInfo As ConfigSpedPisCofinsTrasfBcoInfo = New ConfigSpedPisCofinsTrasfBcoInfo
 
-        ' In an empty set, where BOF and EOF are both true, no field is read and the Info keeps
-        ' its default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' With no current row, where BOF or EOF is true as in an empty set, no field is read
+        ' and the Info keeps its default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objConfigSpedPisCofinsTrasfBcoInfo.NumCspc_csptb = NumCspc_csptb
             objConfigSpedPisCofinsTrasfBcoInfo.CAP_csptb = CAP_csptb
             objConfigSpedPisCofinsTrasfBcoInfo.TipoReceita_csptb = TipoReceita_csptb

@@ -2804,13 +2804,12 @@ Public MustInherit Class _ContratoSocialSocioEmpresa
 
 	#Region "GetInfoData"
 	''' <summary>
-	''' Copies the current row into a new Info object. The test below fails only when BOF and
-	''' EOF are both true, which is an empty recordset; that case returns an Info with no fields
-	''' set.
+	''' Copies the current row into a new Info object. The test below fails when BOF or EOF is
+	''' true, that is, when there is no current row; that case returns an Info with no fields set.
 	''' </summary>
 	Public Function GetInfoData() As ContratoSocialSocioEmpresaInfo
 		Dim objContratoSocialSocioEmpresaInfo as ContratoSocialSocioEmpresaInfo = New ContratoSocialSocioEmpresaInfo
-			If not Me.DefaultView.EOF OrElse NOT Me.DefaultView.BOF Then
+			If not Me.DefaultView.EOF AndAlso NOT Me.DefaultView.BOF Then
 				' The key pair, PorcCota_csse and VinculoSocietario_csse are read without a
 				' null check. Every other column is copied only when it is not null, leaving
 				' the Info field unset otherwise.

@@ -869,9 +869,9 @@ Public MustInherit Class _CotacaoGeral
 	Public Function GetInfoData() As CotacaoGeralInfo
 		Dim info As CotacaoGeralInfo = New CotacaoGeralInfo()
 
-		' When the recordset is empty, both EOF and BOF are true, and the info is returned
-		' with its default values instead of reading a missing row.
-		If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' When there is no current row, with EOF or BOF true as in an empty recordset, the
+		' info is returned with its default values instead of reading a missing row.
+		If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 		Else
 			info.Num_CotG = Me.Num_CotG
 			info.Descricao_CotG = Me.Descricao_CotG

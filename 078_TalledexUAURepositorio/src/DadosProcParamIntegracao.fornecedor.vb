@@ -566,9 +566,9 @@ Partial Public MustInherit Class _DadosProcParamIntegracao
 
     Public Function GetInfoData() As DadosProcParamIntegracaoInfo
         Dim objDadosProcParamIntegracaoInfo As New DadosProcParamIntegracaoInfo()
-        ' Skipped only when EOF and BOF are both true, as with an empty recordset. In that
-        ' case the returned Info carries only its defaults.
-        If Not CType(DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' Skipped when EOF or BOF is true, that is, when there is no current row, as with
+        ' an empty recordset. In that case the returned Info carries only its defaults.
+        If Not CType(DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(DefaultView, UAUADODB.RecordsetClass).BOF Then
             objDadosProcParamIntegracaoInfo.Empresa_ProcPar = Empresa_ProcPar
             objDadosProcParamIntegracaoInfo.NumProc_ProcPar = NumProc_ProcPar
             objDadosProcParamIntegracaoInfo.Obra_ProcPar = Obra_ProcPar

@@ -2018,9 +2018,9 @@ End Class
 
 		Public Function GetInfoData() As DepositosInfo
 			Dim objDepositosInfo As DepositosInfo = New DepositosInfo()
-			' The fields are read unless the recordset is both at BOF and at EOF, which is
-			' when it has no rows. In that case an empty DepositosInfo is returned.
-			If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+			' The fields are read unless the recordset is at BOF or at EOF, where there is
+			' no current row. In that case an empty DepositosInfo is returned.
+			If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 				objDepositosInfo.Empresa_dep = Me.Empresa_dep
 				objDepositosInfo.Numero_Dep = Me.Numero_Dep
 				objDepositosInfo.Banco_Dep = Me.Banco_Dep

@@ -1487,13 +1487,13 @@ End Sub
 
 	End Sub
 	''' <summary>
-	''' Copies the current row into a new Info. When there are no rows (BOF and EOF both true),
-	''' an Info with nothing assigned is returned.
+	''' Copies the current row into a new Info. When there is no current row (BOF or EOF true,
+	''' as with no rows), an Info with nothing assigned is returned.
 	''' </summary>
 	Public Function GetInfoData() As EstruturaOrcaCronogramaGeInfo
 	Dim objEstruturaOrcaCronogramaGeInfo As New EstruturaOrcaCronogramaGeInfo
 
-		If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)
+		If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)
 			Return objEstruturaOrcaCronogramaGeInfo
 		end if
 			objEstruturaOrcaCronogramaGeInfo.Empresa_eoc = Empresa_eoc

@@ -584,9 +584,9 @@ Public MustInherit Class _InsumoOrca
 
 		Dim info as New InsumoOrcaInfo()
 
-		' EOF and BOF are both true when the view has no rows. In that case the returned
-		' object holds only the defaults of a new InsumoOrcaInfo.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		' EOF or BOF is true when the view has no current row, as when it has no rows. In
+		' that case the returned object holds only the defaults of a new InsumoOrcaInfo.
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 		Else
 			info.Empresa_InsO = Me.Empresa_InsO
 			info.Obra_InsO = Me.Obra_InsO

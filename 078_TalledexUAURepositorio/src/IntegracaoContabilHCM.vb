@@ -1011,9 +1011,9 @@ Public MustInherit Class _IntegracaoContabilHCM
 	Public Function GetInfoData() As IntegracaoContabilHCMInfo
 		Dim objIntegracaoContabilHCMInfo As IntegracaoContabilHCMInfo = New IntegracaoContabilHCMInfo()
 
-		' EOF and BOF together mean the recordset is empty. In that case a fresh info object with
-		' default values is returned.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		' EOF or BOF means there is no current row, as in an empty recordset. In that case a
+		' fresh info object with default values is returned.
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 			Return objIntegracaoContabilHCMInfo
 		Else	
 	

@@ -1108,9 +1108,9 @@ Public MustInherit Class _IntegracaoEmpresaFilialHCM
     Public Overloads Function GetInfoData() As IntegracaoEmpresaFilialHCMInfo
         Dim objIntegracaoEmpresaFilialHCMInfo As IntegracaoEmpresaFilialHCMInfo = New IntegracaoEmpresaFilialHCMInfo()
 
-        ' The condition is false only when EOF and BOF are both set, as with no rows. In that
-        ' case the returned info keeps its default values, including Num_iefh 0.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when EOF or BOF is set, that is, when there is no current
+        ' row. In that case the returned info keeps its default values, including Num_iefh 0.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objIntegracaoEmpresaFilialHCMInfo.Num_iefh = Me.Num_iefh
             objIntegracaoEmpresaFilialHCMInfo.Empresa_iefh = Me.Empresa_iefh

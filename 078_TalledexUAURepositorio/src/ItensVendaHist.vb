@@ -2135,15 +2135,15 @@ Public Function ColumnNamesCOM() AS ItensVendaHistColumnNames
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. When the recordset is at both BOF and EOF, as it
-    ''' is with no rows, the Info comes back with its defaults.
+    ''' Copies the current row into a new Info. When the recordset is at BOF or EOF, with no
+    ''' current row, the Info comes back with its defaults.
     ''' </summary>
     Public Function GetInfoData() As ItensVendaHistInfo
 
         Dim objItensVendaHistInfo As ItensVendaHistInfo = New ItensVendaHistInfo()
 
         ' Verifica se existe esta linha, condio necessria para BS, pois no Update j exclui o registro
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             ' Retorna as colunas
             objItensVendaHistInfo.Empresa_Itvh = Empresa_Itvh
             objItensVendaHistInfo.Obra_Itvh = Obra_Itvh

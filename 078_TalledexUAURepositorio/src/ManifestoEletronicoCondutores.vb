@@ -417,12 +417,12 @@ Public MustInherit Class _ManifestoEletronicoCondutores
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. If the view is at both BOF and EOF, as with
-    ''' an empty result, the info object is returned with default field values.
+    ''' Copies the current row into a new info object. If the view is at BOF or EOF, with no
+    ''' current row as in an empty result, the info object is returned with default field values.
     ''' </summary>
     Public Function GetInfoData() As ManifestoEletronicoCondutoresInfo
         Dim objInfoData As New ManifestoEletronicoCondutoresInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfoData.Num_mec = Me.Num_mec
             objInfoData.EmpresaMe_mec = Me.EmpresaMe_mec
             objInfoData.NumMe_mec = Me.NumMe_mec

@@ -556,9 +556,9 @@ Public MustInherit Class _ModeloNF
 
 		Dim objModeloNFInfo As New ModeloNFInfo()
 	    	
-		' An empty recordset, where BOF and EOF are both true, yields an info object with default
-		' values and no exception.
-		If Not (Me.DefaultView.EOF = True AndAlso Me.DefaultView.BOF = True) Then
+		' With no current row, where BOF or EOF is true as in an empty recordset, the info object
+		' comes back with default values and no exception.
+		If Not (Me.DefaultView.EOF = True OrElse Me.DefaultView.BOF = True) Then
 			
 			objModeloNFInfo.Num_mnf = Me.Num_mnf
 			objModeloNFInfo.Descr_mnf = Me.Descr_mnf

@@ -1473,9 +1473,9 @@ Public MustInherit Class _ObraConfigPgtoDebito
         Dim objObraConfigPgtoDebitoInfo As ObraConfigPgtoDebitoInfo
         objObraConfigPgtoDebitoInfo = New ObraConfigPgtoDebitoInfo
 
-        ' This is true unless the view is both BOF and EOF. When it is false, the info object is
-        ' returned with default member values.
-        If (Not Me.DefaultView.EOF) Or (Not Me.DefaultView.BOF) Then
+        ' This is true unless the view is at BOF or EOF. When it is false, there is no current
+        ' row and the info object is returned with default member values.
+        If (Not Me.DefaultView.EOF) And (Not Me.DefaultView.BOF) Then
 
 				'Carrega Primary Key
 				objObraConfigPgtoDebitoInfo.Empresa_ocpd = Me.Empresa_ocpd

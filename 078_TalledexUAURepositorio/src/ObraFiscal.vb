@@ -2108,9 +2108,9 @@ Private _joins As JoinsProxy = Nothing
            ' the result after the copy.
            Dim ObjResult As New ObraFiscalInfo
 
-           ' The test fails only when the view is at both BOF and EOF, as for an empty recordset.
-           ' In that case a new ObraFiscalInfo is returned with nothing copied into it.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' The test fails when the view is at BOF or EOF, where there is no current row, as for an
+           ' empty recordset. In that case a new ObraFiscalInfo is returned with nothing copied into it.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                ' The key columns and the two flag columns RET_ofisc and
                ' CalculaReceitaPorcProprietario_ofisc are copied with no NULL check. Each other
                ' column is copied only when not NULL, so the result keeps its own default for a

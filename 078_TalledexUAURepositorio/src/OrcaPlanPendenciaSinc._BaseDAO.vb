@@ -1094,9 +1094,9 @@ Public MustInherit Class _OrcaPlanPendenciaSinc
 
 		Dim objOrcaPlanPendenciaSincInfo As OrcaPlanPendenciaSincInfo = New OrcaPlanPendenciaSincInfo()
 
-		' An empty info is returned only when the recordset is at both BOF and EOF, that is, when
-		' it has no rows.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' An empty info is returned when the recordset is at BOF or EOF, that is, when there is
+		' no current row.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 
 			objOrcaPlanPendenciaSincInfo.Num_opps = Me.Num_opps
 			objOrcaPlanPendenciaSincInfo.NumPla_opps = Me.NumPla_opps

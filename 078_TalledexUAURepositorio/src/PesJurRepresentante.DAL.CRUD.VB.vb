@@ -132,9 +132,9 @@ Partial Public MustInherit Class _PesJurRepresentante
 
     Public Function GetInfoData() As PesJurRepresentanteInfo
         Dim objPesJurRepresentanteInfo As New PesJurRepresentanteInfo
-        ' Fields are copied unless EOF and BOF are both set, as they are on an empty view. In
-        ' that case the returned Info holds default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless EOF or BOF is set, as on an empty view or past either end.
+        ' In that case there is no current row and the returned Info holds default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPesJurRepresentanteInfo.CodPesJur_pjr = Me.CodPesJur_pjr
             objPesJurRepresentanteInfo.CodPesFis_pjr = Me.CodPesFis_pjr
             objPesJurRepresentanteInfo.CodCad_pjr = Me.CodCad_pjr

@@ -1427,9 +1427,9 @@ Public MustInherit Class _PlanilhaCronogramaGe
 
     Public Function GetInfoData() As PlanilhaCronogramaGeInfo
         Dim objPlanilhaCronogramaGeInfo As New PlanilhaCronogramaGeInfo
-        ' The test fails only when the view is at BOF and EOF together, as with an empty view;
-        ' then a blank info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when the view is at BOF or EOF, where there is no current row, as
+        ' with an empty view; then a blank info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objPlanilhaCronogramaGeInfo.Empresa_plm = Me.Empresa_plm
             objPlanilhaCronogramaGeInfo.Obra_plm = Me.Obra_plm

@@ -1048,9 +1048,9 @@ End Class
 	Public Function GetInfoData() As ProspectInteresseProdutoInfo
 		Dim objProspectInteresseProdutoReturn As ProspectInteresseProdutoInfo					
 		objProspectInteresseProdutoReturn = New ProspectInteresseProdutoInfo()				
-		' Fields are copied unless the view is at both BOF and EOF, which for an ADO recordset
-		' means it holds no rows. In that case the returned object keeps its default values.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Fields are copied unless the view is at BOF or EOF, which for an ADO recordset means
+		' there is no current row. In that case the returned object keeps its default values.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objProspectInteresseProdutoReturn.NumProd_pip = Me.NumProd_pip			
 			objProspectInteresseProdutoReturn.NumPpt_pip = Me.NumPpt_pip			
 			objProspectInteresseProdutoReturn.NumPpi_pip = Me.NumPpi_pip			

@@ -1107,9 +1107,9 @@ End Sub
 Public Function GetInfoData() As QualificacaoFornecedorInfo
 	Dim objQualificacaoFornecedorInfo As QualificacaoFornecedorInfo = New QualificacaoFornecedorInfo()
 	
-	' This block is skipped only when the view is at both BOF and EOF, which is the empty-set
-	' case. An empty set returns an info with nothing assigned.
-	If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+	' This block is skipped when the view is at BOF or EOF, where there is no current row, as
+	' in an empty set. Then an info with nothing assigned is returned.
+	If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 		' Key columns are copied without a null check.
 		objQualificacaoFornecedorInfo.Num_Quali = Num_Quali
 		objQualificacaoFornecedorInfo.CodPes_Quali = CodPes_Quali

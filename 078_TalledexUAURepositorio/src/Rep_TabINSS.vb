@@ -1362,9 +1362,9 @@ End Function
 
            Dim objInfo As New TabINSSInfo
 
-           ' Fields are copied unless the view is both at BOF and at EOF. In that case an Info
-           ' with default field values is returned.
-           If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then
+           ' Fields are copied unless the view is at BOF or at EOF, with no current row. In
+           ' that case an Info with default field values is returned.
+           If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
                objInfo.Aliquota_Inss = Me.Aliquota_Inss
                objInfo.ValorInferior_Inss = Me.ValorInferior_Inss
                objInfo.ValorLimite_Inss = Me.ValorLimite_Inss

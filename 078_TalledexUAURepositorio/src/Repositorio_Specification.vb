@@ -956,9 +956,9 @@ Public MustInherit Class _EstruturaPlanTotal
 
 	Public Function GetInfoData() As EstruturaPlanTotalInfo
 		Dim objInfo As EstruturaPlanTotalInfo = New EstruturaPlanTotalInfo()
-		' Values are copied unless the recordset is both BOF and EOF, that is, it has no rows. In
-		' that case the returned object keeps its default values.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' Values are copied unless the recordset is at BOF or EOF, that is, it has no current
+		' row. In that case the returned object keeps its default values.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Empresa_ept = Me.Empresa_ept
 			objInfo.Obra_ept = Me.Obra_ept
 			objInfo.Item_ept = Me.Item_ept

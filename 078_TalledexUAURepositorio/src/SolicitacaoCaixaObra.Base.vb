@@ -873,9 +873,9 @@ Protected Overrides Function GetIdentityField() As String
        
            Dim objSolicitacaoCaixaObraInfo As New SolicitacaoCaixaObraInfo
 
-           ' The copy is skipped only when EOF and BOF are both set, which is the case for an
-           ' empty recordset. In that case the caller gets a fresh Info with default values.
-           If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then			
+           ' The copy is skipped when EOF or BOF is set, that is, when there is no current row, as
+           ' for an empty recordset. In that case the caller gets a fresh Info with default values.
+           If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then			
    				objSolicitacaoCaixaObraInfo.Num_SolCx = Num_SolCx 
    				objSolicitacaoCaixaObraInfo.Empresa_SolCx = Empresa_SolCx 
    				objSolicitacaoCaixaObraInfo.Obra_SolCx = Obra_SolCx 

@@ -1302,15 +1302,15 @@ End Class
 	End Sub
 	
 	''' <summary>
-	''' An empty recordset (both BOF and EOF) returns a new data object with default values and no
-	''' error. When NumCim_uanu is null in the current row, the data object's NumCim_uanu is left
-	''' unassigned.
+	''' With no current row (BOF or EOF, as in an empty recordset) a new data object with default
+	''' values is returned, with no error. When NumCim_uanu is null in the current row, the data
+	''' object's NumCim_uanu is left unassigned.
 	''' </summary>
 	Public Function GetInfoData() As UnidadeAnuncioInfo
 	
 		Dim objInfo As New UnidadeAnuncioInfo()
 		
-		If DefaultView.EOF AndAlso DefaultView.BOF Then
+		If DefaultView.EOF OrElse DefaultView.BOF Then
 
 		Else
 			objInfo.Empresa_uanu = Me.Empresa_uanu

@@ -463,9 +463,9 @@ Public MustInherit Class _VendaCarteiraCap
 
 	Public Function GetInfoData() As VendaCarteiraCapInfo
 		Dim objInfo As New VendaCarteiraCapInfo()
-		' The fields stay at their defaults only when the cursor is at both EOF and BOF, which is
-		' the case for an empty recordset.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The fields stay at their defaults when the cursor is at EOF or BOF, that is, when there
+		' is no current row, as for an empty recordset.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInfo.Id_vcc = Me.Id_vcc
 			objInfo.Idvc_vcc = Me.Idvc_vcc
 			objInfo.Cap_vcc = Me.Cap_vcc

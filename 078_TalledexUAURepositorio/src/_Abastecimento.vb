@@ -2323,9 +2323,9 @@ Public MustInherit Class _Abastecimento
 	Public Function GetInfoData() As AbastecimentoInfo
 
 		Dim objAbastecimentoInfo As New AbastecimentoInfo
-		' This is false only when EOF and BOF are both set, i.e. the set is empty. An empty
-		' set returns an info object holding only default values.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		' This is false when EOF or BOF is set, i.e. when there is no current row. Then an
+		' info object holding only default values is returned.
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objAbastecimentoInfo.NumSeq_Abas = Me.NumSeq_Abas
 			objAbastecimentoInfo.NumPatEqu_Abas = Me.NumPatEqu_Abas
 			objAbastecimentoInfo.EmpObr_Abas = Me.EmpObr_Abas

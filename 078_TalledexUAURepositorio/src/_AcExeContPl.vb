@@ -650,10 +650,9 @@ Public MustInherit Class _AcExeContPl
 #Region "IDBObject.GetInfoData"
     Public Function GetInfoData() As AcExeContPlInfo
         Dim objAcExeContPlInfo As New AcExeContPlInfo
-        ' The copy is skipped only when BOF and EOF are both set, which in ADO marks an empty
-        ' recordset. In that case a blank AcExeContPlInfo is returned. A cursor resting past
-        ' either end still has its fields read.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' The copy is skipped when BOF or EOF is set, which in ADO marks a position with no
+        ' current row. In that case a blank AcExeContPlInfo is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objAcExeContPlInfo.Empresa_AcPl = Empresa_AcPl
             objAcExeContPlInfo.Contrato_AcPl = Contrato_AcPl
             objAcExeContPlInfo.CodAec_AcPl = CodAec_AcPl

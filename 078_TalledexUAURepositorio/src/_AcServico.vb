@@ -1970,9 +1970,9 @@ Public MustInherit Class _AcServico
 	Public Function GetInfoData() As AcServicoInfo
 		Dim objAcServicoInfo As AcServicoInfo = New AcServicoInfo()
 
-		' The copy is skipped only when both EOF and BOF are true, which means an empty set. In
+		' The copy is skipped when EOF or BOF is true, which means there is no current row. In
 		' that case an unfilled info object is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objAcServicoInfo.Empresa_acs = Me.Empresa_acs
 			objAcServicoInfo.Obra_acs = Me.Obra_acs
 			objAcServicoInfo.Item_acs = Me.Item_acs

@@ -1829,15 +1829,14 @@ Public MustInherit Class _AcompContratoVenda
 
     End Sub
     ''' <summary>
-    ''' Copies the current row into a new info object. The guard fails only when both BOF and EOF
-    ''' are true, which is the empty-recordset case, and then every value on the returned info is
-    ''' left unset.
+    ''' Copies the current row into a new info object. The guard fails when BOF or EOF is true, that
+    ''' is, when there is no current row, and then every value on the returned info is left unset.
     ''' </summary>
     Public Function GetInfoData() As AcompContratoVendaInfo
 
         Dim objAcompContratoVendaInfo As New AcompContratoVendaInfo
 
-        If CType(Me.DefaultView, RecordsetClass).EOF = False OrElse CType(Me.DefaultView, RecordsetClass).BOF = False Then
+        If CType(Me.DefaultView, RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, RecordsetClass).BOF = False Then
 
             objAcompContratoVendaInfo.Empresa_acv = Me.Empresa_acv
             objAcompContratoVendaInfo.Obra_acv = Me.Obra_acv

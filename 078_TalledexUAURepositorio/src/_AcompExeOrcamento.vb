@@ -1160,14 +1160,14 @@ Public MustInherit Class _AcompExeOrcamento
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new Info. When the set is empty (both BOF and EOF), the Info
-	''' comes back with its defaults. Columns that are null in the row are left unset on the Info
-	''' rather than copied.
+	''' Copies the current row into a new Info. With no current row (BOF or EOF, as in an empty
+	''' set), the Info comes back with its defaults. Columns that are null in the row are left
+	''' unset on the Info rather than copied.
 	''' </summary>
 	Public Function GetInfoData() As AcompExeOrcamentoInfo
 
 		Dim objAcompExeOrcamentoInfo As AcompExeOrcamentoInfo = New AcompExeOrcamentoInfo()	
-		If Not (Me.DefaultView.EOF = True AndAlso Me.DefaultView.BOF = True) Then
+		If Not (Me.DefaultView.EOF = True OrElse Me.DefaultView.BOF = True) Then
 			objAcompExeOrcamentoInfo.Empresa_AcOrc = Me.Empresa_AcOrc	
 			objAcompExeOrcamentoInfo.Contrato_AcOrc = Me.Contrato_AcOrc	
 			objAcompExeOrcamentoInfo.CodAcomp_AcOrc = Me.CodAcomp_AcOrc	

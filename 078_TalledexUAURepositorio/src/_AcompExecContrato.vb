@@ -3128,14 +3128,14 @@ End Property
 #Region "GetInfoData()"
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the set is empty, EOF and BOF are
-    ''' both true, and a new info object with nothing assigned is returned.
+    ''' Copies the current row into a new info object. When there is no current row, EOF or
+    ''' BOF is true, and a new info object with nothing assigned is returned.
     ''' </summary>
     Public Function GetInfoData() As AcompExecContratoInfo
 
         Dim objInfo As New AcompExecContratoInfo
 
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             ' Key columns are copied without a null check, as in AddNew.
             objInfo.Empresa_aec = Me.Empresa_aec

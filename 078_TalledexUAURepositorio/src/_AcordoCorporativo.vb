@@ -1036,9 +1036,9 @@ Public MustInherit Class _AcordoCorporativo
     Public Function GetInfoData() As AcordoCorporativoInfo
         Dim objAcordoCorporativoInfo As New AcordoCorporativoInfo
 
-        ' The info object is filled unless EOF and BOF are both true, which is the empty-set case.
-        ' In that case it comes back holding default values only.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The info object is filled unless EOF or BOF is true, which means there is no current
+        ' row. In that case it comes back holding default values only.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             objAcordoCorporativoInfo.Num_ac = Num_ac
             objAcordoCorporativoInfo.CodForn_ac = CodForn_ac
             objAcordoCorporativoInfo.DataInicio_ac = DataInicio_ac

@@ -960,14 +960,13 @@ Public MustInherit Class _AcordoCorporativoInsumos
 
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the loaded set is empty, both EOF and
-    ''' BOF are true and a blank info object is returned.
+    ''' Copies the current row into a new info object. When there is no current row, with EOF or
+    ''' BOF true as in an empty set, a blank info object is returned.
     ''' </summary>
     Public Function GetInfoData() As AcordoCorporativoInsumosInfo
         Dim objAcordoCorporativoInsumosInfo As AcordoCorporativoInsumosInfo = New AcordoCorporativoInsumosInfo()
-        ' True unless EOF and BOF are both set, which is the empty-recordset case. A cursor
-        ' positioned past the last row of a non-empty set still enters this block.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' True only when neither EOF nor BOF is set, that is, when there is a current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objAcordoCorporativoInsumosInfo.Num_aci = Me.Num_aci
             objAcordoCorporativoInsumosInfo.NumAc_aci = Me.NumAc_aci

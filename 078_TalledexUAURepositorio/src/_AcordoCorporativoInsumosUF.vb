@@ -1087,12 +1087,12 @@ Public MustInherit Class _AcordoCorporativoInsumosUF
 #Region "GetInfoData"
     ' Convert the resultado of this table to Info object
     Public Function GetInfoData() As AcordoCorporativoInsumosUFInfo
-        ' Fields are copied unless EOF and BOF are both true, which in ADO means the set has
-        ' no rows. In that case the info is returned as freshly constructed, with ID_aciuf
-        ' left unset. Callers cannot tell that result from a row by its type alone.
+        ' Fields are copied unless EOF or BOF is true, which in ADO means there is no
+        ' current row. In that case the info is returned as freshly constructed, with
+        ' ID_aciuf left unset. Callers cannot tell that result from a row by its type alone.
         Dim objAcordoCorporativoInsumosUFInfo As New AcordoCorporativoInsumosUFInfo
         'Chamado: 48352
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objAcordoCorporativoInsumosUFInfo.ID_aciuf = Me.ID_aciuf
             objAcordoCorporativoInsumosUFInfo.CodIns_aciuf = Me.CodIns_aciuf
             objAcordoCorporativoInsumosUFInfo.UF_aciuf = Me.UF_aciuf

@@ -1221,9 +1221,9 @@ Public MustInherit Class _AcordoCorporativoServicosUF
 
 		Public Function GetInfoData() As AcordoCorporativoServicosUFInfo
             Dim objAcordoCorporativoServicosUFInfo as New AcordoCorporativoServicosUFInfo
-            ' Eof and Bof together mean the recordset is empty. In that case every field of the
-            ' returned object keeps its default value.
-            If Not (Me.DefaultView.Eof AndAlso Me.DefaultView.Bof) Then
+            ' Eof or Bof means there is no current row, as in an empty recordset. In that case
+            ' every field of the returned object keeps its default value.
+            If Not (Me.DefaultView.Eof OrElse Me.DefaultView.Bof) Then
 				objAcordoCorporativoServicosUFInfo.ID_acsuf =  Me.ID_acsuf
 				objAcordoCorporativoServicosUFInfo.CodServ_acsuf =  Me.CodServ_acsuf
 				objAcordoCorporativoServicosUFInfo.UF_acsuf =  Me.UF_acsuf

@@ -854,9 +854,9 @@ Public MustInherit Class _AcordoListaPrecoReferencia
 
     Public Function GetInfoData() As AcordoListaPrecoReferenciaInfo
         Dim oINfo as new AcordoListaPrecoReferenciaInfo
-        ' False only when both BOF and EOF are set, which is an empty set. In that case the
-        ' returned info keeps its default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then                                    
+        ' False when BOF or EOF is set, that is, when there is no current row. In that case
+        ' the returned info keeps its default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then                                    
            
             oINfo.Num_aclpr = Num_aclpr                                                                    
                         

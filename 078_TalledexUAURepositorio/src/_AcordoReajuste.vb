@@ -721,9 +721,9 @@ Public MustInherit Class _AcordoReajuste
     ''' <remarks>esta funcao nao possui tratamento de erro.</remarks>
     Public Function GetInfoData() As AcordoReajusteInfo
         Dim objAcordoReajusteInfo As New AcordoReajusteInfo()
-        ' An empty recordset (both BOF and EOF) returns an info object with every field at its
-        ' default.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' With no current row (BOF or EOF, as in an empty recordset) an info object with every
+        ' field at its default is returned.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objAcordoReajusteInfo.Num_Reaj = Me.Num_Reaj
             objAcordoReajusteInfo.DataAcordo_Reaj = Me.DataAcordo_Reaj
             objAcordoReajusteInfo.TipoAcordo_Reaj = Me.TipoAcordo_Reaj

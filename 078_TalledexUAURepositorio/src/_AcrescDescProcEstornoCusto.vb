@@ -2004,9 +2004,9 @@ Private Sub ValidaDados(ByVal objAcrescDescProcEstornoCustoInfo As AcrescDescPro
 
         Dim objInfo As AcrescDescProcEstornoCustoInfo = New AcrescDescProcEstornoCustoInfo
 
-        ' When the view is both at BOF and at EOF, it has no rows, and an info object with
-        ' only default values is returned.
-        If Me.DefaultView.EOF = True And Me.DefaultView.BOF = True Then
+        ' When the view is at BOF or at EOF, it has no current row, and an info object
+        ' with only default values is returned.
+        If Me.DefaultView.EOF = True Or Me.DefaultView.BOF = True Then
             Return objInfo
         End If
 

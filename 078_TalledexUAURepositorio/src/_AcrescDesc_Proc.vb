@@ -1772,13 +1772,13 @@ Public MustInherit Class _AcrescDesc_Proc
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is at both BOF and
-    ''' EOF, as an empty recordset is, the object comes back with all properties at their
-    ''' defaults.
+    ''' Copies the current row into a new info object. When the recordset is at BOF or EOF,
+    ''' with no current row as in an empty recordset, the object comes back with all
+    ''' properties at their defaults.
     ''' </summary>
     Public Function GetInfoData() As AcrescDesc_ProcInfo
         Dim objAcrescDesc_ProcInfo As AcrescDesc_ProcInfo = New AcrescDesc_ProcInfo()
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objAcrescDesc_ProcInfo.Empresa_acd = Me.Empresa_acd
             objAcrescDesc_ProcInfo.Numero_acd = Me.Numero_acd
             objAcrescDesc_ProcInfo.NumProc_acd = Me.NumProc_acd

@@ -1914,14 +1914,14 @@ End Class
 	End Sub
 
 	''' <summary>
-	''' When the recordset has no rows (EOF and BOF both true), an info object with default values
-	''' is returned instead of Nothing.
+	''' When the recordset has no current row (EOF or BOF true), an info object with default
+	''' values is returned instead of Nothing.
 	''' </summary>
 	Public Function GetInfoData() As AdiantamentoComissaoInfo 
 
 		Dim objAdiantamentoComissaoInfo As New AdiantamentoComissaoInfo
 
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then 
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then 
 
 			objAdiantamentoComissaoInfo.Num_adc = Num_adc
 			objAdiantamentoComissaoInfo.EmpresaProcPar_adc = EmpresaProcPar_adc

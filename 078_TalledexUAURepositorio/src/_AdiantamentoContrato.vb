@@ -1962,12 +1962,12 @@ Public MustInherit Class _AdiantamentoContrato
     End Sub
 	
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is empty (EOF and BOF both
-    ''' true) the info comes back with all fields at their defaults.
+    ''' Copies the current row into a new info object. When there is no current row (EOF or BOF
+    ''' true, as in an empty recordset) the info comes back with all fields at their defaults.
     ''' </summary>
     Public Function GetInfoData() As AdiantamentoContratoInfo
         Dim theInfo as new AdiantamentoContratoInfo()
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             theInfo.Empresa_AdCont = Me.Empresa_AdCont 
             theInfo.Contrato_AdCont = Me.Contrato_AdCont 
             theInfo.Num_AdCont = Me.Num_AdCont 

@@ -308,8 +308,8 @@ Partial Public MustInherit Class _AdiantamentoQuinz
 
         Dim objInfo As New AdiantamentoQuinzInfo
 
-        ' EOF and BOF both true means the view has no rows. Only then is the copy skipped.
-        If Not (Me.DefaultView.EOF() AndAlso Me.DefaultView.BOF()) Then
+        ' EOF or BOF true means the view has no current row. Only then is the copy skipped.
+        If Not (Me.DefaultView.EOF() OrElse Me.DefaultView.BOF()) Then
 
             objInfo.NumCapRH_AdQ = Me.NumCapRH_AdQ
             objInfo.Empresa_AdQ = Me.Empresa_AdQ

@@ -1343,9 +1343,9 @@ Public MustInherit Class _AdicTempoServ
 	
 		Dim objAdicTempoServInfo As  New AdicTempoServInfo()
 				
-		' The info object is filled unless the recordset is empty (BOF and EOF both true). In that
-		' case the caller gets a new AdicTempoServInfo with no field taken from a row.
-		If Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF Then
+		' The info object is filled unless there is no current row (BOF or EOF true). In that case
+		' the caller gets a new AdicTempoServInfo with no field taken from a row.
+		If Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF Then
 			
 			objAdicTempoServInfo.Empresa_AdT = Me.Empresa_AdT
 								

@@ -2135,9 +2135,9 @@ Public MustInherit Class _AditivoEstruturaContrato
 	Public Function GetInfoData() As AditivoEstruturaContratoInfo
 
 		Dim objAditivoEstruturaContratoInfo As New AditivoEstruturaContratoInfo()
-		' The condition is false only when BOF and EOF are both true, that is, for an empty
-		' recordset. In that case the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition is false when BOF or EOF is true, that is, when there is no current
+		' row. In that case the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objAditivoEstruturaContratoInfo.Empresa_AdEst = Me.Empresa_AdEst
 			objAditivoEstruturaContratoInfo.Contrato_AdEst = Me.Contrato_AdEst
 			objAditivoEstruturaContratoInfo.NumAditivo_AdEst = Me.NumAditivo_AdEst

@@ -1479,10 +1479,9 @@ Public MustInherit Class _Adquirentes
 
         Dim MimEntity As New AdquirentesInfo
 
-        ' When both EOF and BOF are true, the recordset has no rows, and a blank AdquirentesInfo
-        ' with default values is returned. A NULL column leaves the matching info field at its
-        ' default.
-        If DefaultView.EOF AndAlso DefaultView.BOF Then
+        ' When EOF or BOF is true, there is no current row, and a blank AdquirentesInfo with
+        ' default values is returned. A NULL column leaves the matching info field at its default.
+        If DefaultView.EOF OrElse DefaultView.BOF Then
         Else
             MimEntity.Num_adq = Me.Num_adq
             MimEntity.DataCad_adq = Me.DataCad_adq

@@ -1736,9 +1736,9 @@ Public MustInherit Class _AjusteApuracaoICMS
 
 		Dim ajusteapuracaoicmsInfo As New AjusteApuracaoICMSInfo()
 
-		' The condition is false only when BOF and EOF are both true, that is, when no rows are
-		' loaded. In that case the returned info keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition is false when BOF or EOF is true, that is, when there is no current
+		' row. In that case the returned info keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			ajusteapuracaoicmsInfo.Empresa_aai = Me.Empresa_aai
 			ajusteapuracaoicmsInfo.MesFa_aai = Me.MesFa_aai

@@ -773,10 +773,10 @@ Public MustInherit Class _AjusteApuracaoICMSNotasFiscaisEnt
 		Dim result As AjusteApuracaoICMSNotasFiscaisEntInfo = New AjusteApuracaoICMSNotasFiscaisEntInfo()
 
 
-		' BOF and EOF together mean the recordset has no rows. In that case an Info object holding
-		' only default values is returned, never Nothing. Callers cannot tell an empty result from
-		' a row whose fields hold defaults.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		' BOF or EOF means there is no current row. In that case an Info object holding only
+		' default values is returned, never Nothing. Callers cannot tell that result from a row
+		' whose fields hold defaults.
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 		Else
 			' Values are read from the row under the cursor. Position the cursor first (for
 			' example with Item or a key search) to get a specific row.

@@ -988,9 +988,9 @@ Public MustInherit Class _AmbInsApoFunc
 
 	Public Function GetInfoData() As AmbInsApoFuncInfo
 		Dim objAmbInsApoFuncInfo As New AmbInsApoFuncInfo()
-        ' When the view is both at BOF and at EOF, no fields are read and the returned info keeps
-        ' its default values.
-        If ( Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF ) Then
+        ' When the view is at BOF or at EOF, no fields are read and the returned info keeps its
+        ' default values.
+        If ( Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF ) Then
 				objAmbInsApoFuncInfo.NumAmbTrF_AmbIAF = Me.NumAmbTrF_AmbIAF
 				objAmbInsApoFuncInfo.NumCapRH_AmbIAF = Me.NumCapRH_AmbIAF
 				objAmbInsApoFuncInfo.NumExpRFun_AmbIAF = Me.NumExpRFun_AmbIAF

@@ -1515,9 +1515,9 @@ End Sub
 	
 	Public Function GetInfoData() As AmbienteTrabFuncInfo
 		Dim objAmbienteTrabFuncInfo as New AmbienteTrabFuncInfo()
-		' The condition is false only when the view is at both BOF and EOF, which is the empty
-		' case. Then an Info with default values is returned.
-		If Not (MyBase.DefaultView.EOF) OrElse Not (MyBase.DefaultView.BOF) Then
+		' The condition is false when the view is at BOF or EOF, where there is no current
+		' row. Then an Info with default values is returned.
+		If Not (MyBase.DefaultView.EOF) AndAlso Not (MyBase.DefaultView.BOF) Then
 			objAmbienteTrabFuncInfo.Num_AmbTrF = Me.Num_AmbTrF
 			objAmbienteTrabFuncInfo.NumCapRH_AmbTrF = Me.NumCapRH_AmbTrF
 			objAmbienteTrabFuncInfo.NumExpRFun_AmbTrF = Me.NumExpRFun_AmbTrF

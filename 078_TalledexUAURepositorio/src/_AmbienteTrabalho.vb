@@ -1782,9 +1782,9 @@ Public MustInherit Class _AmbienteTrabalho
 
         Dim info As New AmbienteTrabalhoInfo()
 
-        ' EOF and BOF both true means the recordset is empty. In that case the info object is
-        ' returned with every field at its default. VB's And evaluates both sides.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' EOF or BOF true means there is no current row. In that case the info object is
+        ' returned with every field at its default. VB's Or evaluates both sides.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
             info.Codigo_AmbTr = Me.Codigo_AmbTr
 

@@ -572,9 +572,9 @@ Public MustInherit Class _AplicacaoInsumoPisCofins
     Public Function GetInfoData() As AplicacaoInsumoPisCofinsInfo
 
         Dim itemInfo As New AplicacaoInsumoPisCofinsInfo
-        ' The block runs unless the view is both EOF and BOF, which happens only when it has no
-        ' rows. An empty view returns a new, unfilled info object.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block runs unless the view is at EOF or BOF, where it has no current row. Then a
+        ' new, unfilled info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             itemInfo.Num_aipc = Num_aipc
 

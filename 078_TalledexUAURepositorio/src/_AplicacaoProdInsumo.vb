@@ -3725,15 +3725,13 @@ Public MustInherit Class _AplicacaoProdInsumo : Inherits SqlClientEntity
 
 #Region " GetInfoData "
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty recordset BOF and EOF are
-    ''' both set, so nothing is copied and every field keeps the value a new
-    ''' AplicacaoProdInsumoInfo starts with.
+    ''' Copies the current row into a new info object. With no current row, where BOF or EOF is set,
+    ''' nothing is copied and every field keeps the value a new AplicacaoProdInsumoInfo starts with.
     ''' </summary>
     Public Function GetInfoData() As AplicacaoProdInsumoInfo
         Dim ApisInfo As New AplicacaoProdInsumoInfo
-        ' A row is read only when the cursor is not at both ends at once, which rules out the
-        ' empty set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' A row is read only when the cursor is at neither end, which rules out the empty set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ApisInfo.Num_api = Me.Num_api
             ApisInfo.Tipo_api = Me.Tipo_api
             ApisInfo.Descr_api = Me.Descr_api

@@ -1187,14 +1187,13 @@ Public MustInherit Class _AplicacaoProdutoPisCofins
     End Sub
 
     ''' <summary>
-    ''' Returns a new info object filled from the current row. On an empty recordset, where both
-    ''' EOF and BOF are true, it returns the object with none of its columns assigned.
+    ''' Returns a new info object filled from the current row. With no current row, where EOF or
+    ''' BOF is true, it returns the object with none of its columns assigned.
     ''' </summary>
     Public Function GetInfoData() As AplicacaoProdutoPisCofinsInfo
         Dim objInfo As AplicacaoProdutoPisCofinsInfo = New AplicacaoProdutoPisCofinsInfo()
-        ' The test is true unless both EOF and BOF hold. A cursor at BOF or EOF on a non-empty
-        ' recordset still enters this block.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The test is true only when neither EOF nor BOF holds.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Num_appc = Me.Num_appc
             objInfo.RegTributario_appc = Me.RegTributario_appc
             objInfo.PorcPis_appc = Me.PorcPis_appc

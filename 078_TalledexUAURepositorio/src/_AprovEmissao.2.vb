@@ -185,14 +185,14 @@ Partial Public MustInherit Class _AprovEmissao
 
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is empty, the object is
-    ''' returned with nothing copied.
+    ''' Copies the current row into a new info object. When the view has no current row, the
+    ''' object is returned with nothing copied.
     ''' </summary>
     Public Function GetInfoData() As AprovEmissaoInfo
         Dim objAprovEmissaoInfo As AprovEmissaoInfo = new AprovEmissaoInfo()
 
-        ' This is false only when EOF and BOF are both set, which means the view has no rows.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' This is false when EOF or BOF is set, which means the view has no current row.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             objAprovEmissaoInfo.Empresa_apv = Empresa_apv
             objAprovEmissaoInfo.NumProc_apv = NumProc_apv
             objAprovEmissaoInfo.NumParc_apv = NumParc_apv

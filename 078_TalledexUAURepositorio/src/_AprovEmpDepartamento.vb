@@ -786,9 +786,9 @@ Partial Public MustInherit Class _AprovEmpDepartamento
     Public Function GetInfoData() As AprovEmpDepartamentoInfo
 		Dim objAprovEmpDepartamentoInfo As New AprovEmpDepartamentoInfo
 
-        ' An empty info object is returned only when the view is at both BOF and EOF, which ADO
-        ' reports for a recordset with no rows.
-        If ((Not DefaultView.EOF) OrElse (Not DefaultView.BOF)) Then 
+        ' An empty info object is returned when the view is at BOF or EOF, which ADO reports
+        ' when there is no current row.
+        If ((Not DefaultView.EOF) AndAlso (Not DefaultView.BOF)) Then 
 		
             objAprovEmpDepartamentoInfo.CodDep_ApEmpDep = Me.CodDep_ApEmpDep
             objAprovEmpDepartamentoInfo.Sequencia_ApEmpDep = Me.Sequencia_ApEmpDep

@@ -156,9 +156,9 @@ Partial Public Class _AprovacaoAcordoCorporativo
 
     Public Function GetInfoData() As AprovacaoAcordoCorporativoInfo
         Dim objInfo As New AprovacaoAcordoCorporativoInfo
-        ' Only an empty set, which is both BOF and EOF, yields a blank info. Otherwise the current
-        ' row is copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Only a view with no current row, at BOF or EOF, yields a blank info. Otherwise the
+        ' current row is copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Num_aac = Num_aac
             objInfo.NumAc_aac = NumAc_aac
             objInfo.UsrAprov_aac = UsrAprov_aac

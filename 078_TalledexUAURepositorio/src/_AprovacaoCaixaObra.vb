@@ -597,9 +597,9 @@ Public MustInherit Class _AprovacaoCaixaObra
 
         Dim objAprovacaoCaixaObraInfo As New AprovacaoCaixaObraInfo()
 
-        ' The condition is false only when EOF and BOF are both true, which means the recordset is
-        ' empty. In that case a blank info object is returned and no exception is raised.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when EOF or BOF is true, which means there is no current row. In
+        ' that case a blank info object is returned and no exception is raised.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             
             objAprovacaoCaixaObraInfo.Num_ApCx = Me.Num_ApCx
             objAprovacaoCaixaObraInfo.Num_SolCx = Me.Num_SolCx

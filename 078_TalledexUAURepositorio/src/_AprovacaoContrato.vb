@@ -1522,15 +1522,14 @@ Public MustInherit Class _AprovacaoContrato
 	End Sub
 
 	''' <summary>
-	''' Copying is skipped only when BOF and EOF are both set, that is, when no rows are loaded. The
-	''' info is then returned with its defaults. Null optional columns are left at their defaults on
-	''' the info.
+	''' Copying is skipped when BOF or EOF is set, that is, when there is no current row. The info is
+	''' then returned with its defaults. Null optional columns are left at their defaults on the info.
 	''' </summary>
 	Public Function GetInfoData() As AprovacaoContratoInfo
 
 		Dim _info as New AprovacaoContratoInfo
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			_info.Empresa_ApCont = Empresa_ApCont
 			_info.CodCont_ApCont = CodCont_ApCont

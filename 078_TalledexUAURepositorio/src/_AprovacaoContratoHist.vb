@@ -1628,9 +1628,9 @@ cmd.Parameters.Append(_AprovacaoContratoHist.Parameters.NumAp_ApContHist)
 
   Public Function GetInfoData() As AprovacaoContratoHistInfo
     Dim objAprovacaoContratoHistInfo As New AprovacaoContratoHistInfo
-    ' With EOF and BOF both true the recordset has no rows, and an info object with default
-    ' values is returned instead of reading fields from it.
-    If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AND CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+    ' With EOF or BOF true the recordset has no current row, and an info object with
+    ' default values is returned instead of reading fields from it.
+    If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OR CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
       Return objAprovacaoContratoHistInfo
     End If
     objAprovacaoContratoHistInfo.Empresa_ApContHist = Me.Empresa_ApContHist

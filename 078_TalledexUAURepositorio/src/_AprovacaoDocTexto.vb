@@ -1195,9 +1195,9 @@ Public MustInherit Class _AprovacaoDocTexto
         
         Dim objAprovacaoDocTextoInfo = New AprovacaoDocTextoInfo
         
-        ' EOF and BOF are both true only when the recordset has no rows. In that case the returned
-        ' info keeps default values, and the result is never Nothing.
-        If Not ((Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)) Then  
+        ' EOF or BOF is true when the recordset has no current row. In that case the returned info
+        ' keeps default values, and the result is never Nothing.
+        If Not ((Me.DefaultView.EOF OrElse Me.DefaultView.BOF)) Then  
         
 			objAprovacaoDocTextoInfo.NumEtc_adt = Me.NumEtc_adt
 			objAprovacaoDocTextoInfo.NumCons_adt = Me.NumCons_adt

@@ -1885,9 +1885,9 @@ End Sub
 
 	Public Function GetInfoData() As AprovacaoFechamentoCompraInfo
 		Dim objInfo as AprovacaoFechamentoCompraInfo = new AprovacaoFechamentoCompraInfo
-		' EOF and BOF together mean the recordset is empty. A blank info object is returned rather
-		' than reading fields of a nonexistent row.
-		If MyBase.DefaultView.EOF AndAlso MyBase.DefaultView.BOF Then 
+		' EOF or BOF means there is no current row. A blank info object is returned rather than
+		' reading fields of a nonexistent row.
+		If MyBase.DefaultView.EOF OrElse MyBase.DefaultView.BOF Then 
 			Return objInfo
 		End If
 

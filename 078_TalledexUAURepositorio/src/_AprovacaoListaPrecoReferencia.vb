@@ -843,9 +843,9 @@ Data_alpr = objAprovacaoListaPrecoReferenciaInfo.Data_alpr
 
         Dim objAprovacaoListaPrecoReferenciaInfo As AprovacaoListaPrecoReferenciaInfo = New AprovacaoListaPrecoReferenciaInfo()
 
-        ' Fields are copied unless the cursor is at both BOF and EOF. In that case the
+        ' Fields are copied unless the cursor is at BOF or EOF. In that case the
         ' returned info keeps its default values: 0, Nothing and DateTime's default.
-        If  Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If  Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
              
                 objAprovacaoListaPrecoReferenciaInfo.NumLista_alpr = Me.NumLista_alpr
                 objAprovacaoListaPrecoReferenciaInfo.Usr_alpr = Me.Usr_alpr

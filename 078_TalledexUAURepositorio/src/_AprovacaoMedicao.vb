@@ -1562,13 +1562,13 @@ Public MustInherit Class _AprovacaoMedicao
     End Sub 
 
     ''' <summary>
-    ''' Copies the current row into a new info object. Fields are copied unless the view is at both
-    ''' BOF and EOF. Otherwise an info with default values is returned. A NULL optional column
-    ''' leaves the matching info property unassigned.
+    ''' Copies the current row into a new info object. Fields are copied unless the view is at BOF
+    ''' or EOF. Otherwise an info with default values is returned. A NULL optional column leaves
+    ''' the matching info property unassigned.
     ''' </summary>
     Public Function GetInfoData() as  AprovacaoMedicaoInfo
       Dim objAprovacaoMedicaoInfo As  AprovacaoMedicaoInfo = New  AprovacaoMedicaoInfo()
-      If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+      If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
         objAprovacaoMedicaoInfo.Empresa_apmed = Me.Empresa_apmed 
         objAprovacaoMedicaoInfo.CodCont_apmed = Me.CodCont_apmed 

@@ -953,9 +953,9 @@ Public MustInherit Class _AprovacaoPedMat
 	Public Function GetInfoData() As AprovacaoPedMatInfo
 
 		Dim objAprovacaoPedMatInfo As New AprovacaoPedMatInfo()
-		' The condition fails only when the view is at both EOF and BOF, as on an empty recordset.
-		' In that case a blank AprovacaoPedMatInfo is returned.
-		If Me.DefaultView.EOF = False OrElse Not Me.DefaultView.BOF Then
+		' The condition fails when the view is at EOF or BOF, where there is no current row, as on
+		' an empty recordset. In that case a blank AprovacaoPedMatInfo is returned.
+		If Me.DefaultView.EOF = False AndAlso Not Me.DefaultView.BOF Then
 			objAprovacaoPedMatInfo.Empresa_ApPedM = Me.Empresa_ApPedM
 			objAprovacaoPedMatInfo.Obra_ApPedM = Me.Obra_ApPedM
 			objAprovacaoPedMatInfo.Insumo_ApPedM = Me.Insumo_ApPedM

@@ -1688,9 +1688,9 @@ Public MustInherit Class _AprovacaoPedServ
 
             Dim objInfo As AprovacaoPedServInfo = New AprovacaoPedServInfo()
 
-            ' The block is skipped only when the view is at BOF and at EOF together, which in ADO
-            ' means there are no rows. The returned object then keeps all its default values.
-            If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+            ' The block is skipped when the view is at BOF or at EOF, which in ADO means there is
+            ' no current row. The returned object then keeps all its default values.
+            If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
                 objInfo.NumPedido_ApPedS = Me.NumPedido_ApPedS
                 objInfo.Empresa_ApPedS = Me.Empresa_ApPedS

@@ -308,13 +308,13 @@ Partial Public Class _AprovacaoPlanejamento
 
 
     ''' <summary>
-    ''' Copies the current row into a new info object. An empty set, with both EOF and BOF true,
-    ''' returns an info object with no fields set.
+    ''' Copies the current row into a new info object. With no current row, EOF or BOF true, an
+    ''' info object with no fields set is returned.
     ''' </summary>
     Public Function GetInfoData() As AprovacaoPlanejamentoInfo
         Dim objAprovacaoPlanejamentoInfo As New AprovacaoPlanejamentoInfo()
 
-        If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             Return objAprovacaoPlanejamentoInfo
         End If
 

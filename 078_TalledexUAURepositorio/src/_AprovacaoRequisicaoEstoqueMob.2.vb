@@ -187,14 +187,14 @@ Partial Public MustInherit Class _AprovacaoRequisicaoEstoqueMob
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. When the view is at both BOF and EOF, meaning
-	''' it is empty, the info object is returned with default values.
+	''' Copies the current row into a new info object. When the view is at BOF or EOF, meaning it
+	''' has no current row, the info object is returned with default values.
 	''' </summary>
 	Public Overloads Function GetInfoData() As AprovacaoRequisicaoEstoqueMobInfo
 
 		Dim objAprovacaoRequisicaoEstoqueMobInfo As New AprovacaoRequisicaoEstoqueMobInfo()
 
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objAprovacaoRequisicaoEstoqueMobInfo.NumAprovReqEst_apRest = Me.NumAprovReqEst_apRest
 			objAprovacaoRequisicaoEstoqueMobInfo.NumReqEst_apRest = Me.NumReqEst_apRest
 			objAprovacaoRequisicaoEstoqueMobInfo.EmpresaReqEst_apRest = Me.EmpresaReqEst_apRest

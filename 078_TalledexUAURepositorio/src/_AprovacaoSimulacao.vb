@@ -1698,9 +1698,9 @@ End Class
 
 		Dim objAprovacaoSimulacaoInfo As AprovacaoSimulacaoInfo = New AprovacaoSimulacaoInfo()
 	
-		' Fields are copied unless the view is empty, which is when both BOF and EOF are true.
-		' An empty view returns an info holding only default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless the view has no current row, which is when BOF or EOF is
+		' true. Then an info holding only default values is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objAprovacaoSimulacaoInfo.Empresa_apsim = Me.Empresa_apsim
 			objAprovacaoSimulacaoInfo.NumSim_apsim = Me.NumSim_apsim

@@ -1736,14 +1736,14 @@ End Function
 
 #Region "Implicit Band Properties"
 	''' <summary>
-	''' Copies the current row into a new info. Fields are copied unless the view is at both BOF and
-	''' EOF, as with an empty recordset; then the info keeps its defaults. A nullable column that is
-	''' NULL leaves the matching info property unset.
+	''' Copies the current row into a new info. Fields are copied unless the view is at BOF or EOF,
+	''' with no current row; then the info keeps its defaults. A nullable column that is NULL leaves
+	''' the matching info property unset.
 	''' </summary>
 	Public Function GetInfoData() as AprovacaoSimulacaoConfInfo
     	Dim entityInfo As AprovacaoSimulacaoConfInfo = New AprovacaoSimulacaoConfInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF THen
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF THen
 
 		    entityInfo.Empresa_apSC = Me.Empresa_apSC
             entityInfo.Obra_apSC = Me.Obra_apSC

@@ -1842,9 +1842,9 @@ Private _aggregateClause As AggregateClause = Nothing
        Public Function GetInfoData() As AprovacaoValorLimitePlanejadoInfo
            Dim objAprovacaoValorLimitePlanejadoInfo As New AprovacaoValorLimitePlanejadoInfo
 
-           ' This is false only when EOF and BOF are both set, which means the set is empty. In
-           ' that case a new info object with default values is returned.
-           If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+           ' This is false when EOF or BOF is set, which means there is no current row. In that
+           ' case a new info object with default values is returned.
+           If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
                objAprovacaoValorLimitePlanejadoInfo.Obra_avlp = Me.Obra_avlp
                objAprovacaoValorLimitePlanejadoInfo.Empresa_avlp = Me.Empresa_avlp
                objAprovacaoValorLimitePlanejadoInfo.NumCvlp_avlp = Me.NumCvlp_avlp

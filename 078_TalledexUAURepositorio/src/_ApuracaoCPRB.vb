@@ -1011,13 +1011,12 @@ Public MustInherit Class _ApuracaoCPRB
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. The test is false only when the view is at BOF and
-    ''' EOF at once, which in ADO means the recordset is empty; in that case an info holding its
-    ''' default values is returned.
+    ''' Copies the current row into a new info. The test is false when the view is at BOF or EOF, which in
+    ''' ADO means there is no current row; in that case an info holding its default values is returned.
     ''' </summary>
     Public Function GetInfoData() As ApuracaoCPRBInfo
         Dim objApuracaoCPRBInfo As ApuracaoCPRBInfo = New ApuracaoCPRBInfo
-        If ((Not (Me.DefaultView.EOF) OrElse (Not (Me.DefaultView.BOF)))) Then
+        If ((Not (Me.DefaultView.EOF) AndAlso (Not (Me.DefaultView.BOF)))) Then
             objApuracaoCPRBInfo.Num_ApCprb = Me.Num_ApCprb
             objApuracaoCPRBInfo.CodEmp_ApCprb = Me.CodEmp_ApCprb
             objApuracaoCPRBInfo.TipoApur_ApCprb = Me.TipoApur_ApCprb

@@ -2443,14 +2443,14 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty set, where EOF and BOF are
-    ''' both True, the object is returned with its defaults and nothing is thrown.
+    ''' Copies the current row into a new info object. With no current row, where EOF or BOF
+    ''' is True, the object is returned with its defaults and nothing is thrown.
     ''' </summary>
     Public Function GetInfoData() As ApuracaoCPRBDetalheInfo
 
         Dim objApuracaoCPRBDetalheInfo As ApuracaoCPRBDetalheInfo = New ApuracaoCPRBDetalheInfo()
 
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objApuracaoCPRBDetalheInfo.Num_ApCprbD = Me.Num_ApCprbD
             objApuracaoCPRBDetalheInfo.NumAp_ApCprbD = Me.NumAp_ApCprbD
             objApuracaoCPRBDetalheInfo.CodEmp_ApCprbD = Me.CodEmp_ApCprbD

@@ -1266,9 +1266,9 @@ End Sub
 Public Function GetInfoData() As ApuracaoCPRBNotasFiscaisInfo
     Dim objInfo As New ApuracaoCPRBNotasFiscaisInfo()
 
-    ' The fields are copied unless the view is both BOF and EOF, meaning it has no rows; in
-    ' that case an empty info object is returned.
-    If Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF Then	
+    ' The fields are copied unless the view is at BOF or EOF, meaning it has no current
+    ' row; in that case an empty info object is returned.
+    If Not Me.DefaultView.EOF And Not Me.DefaultView.BOF Then	
         objInfo.Num_ApCprbNF = Num_ApCprbNF
         objInfo.NumApCprbD_ApCprbNF = NumApCprbD_ApCprbNF
         objInfo.EmpresaNF_ApCprbNF = EmpresaNF_ApCprbNF

@@ -182,13 +182,12 @@ Partial Public MustInherit Class _ApuracaoDifAliqICMS
     End Sub
 
     ''' <summary>
-    ''' On an empty recordset EOF and BOF are both true, so a new info with default values is
-    ''' returned.
+    ''' With no current row, where EOF or BOF is true, a new info with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As ApuracaoDifAliqICMSInfo
         Dim objApuracaoDifAliqICMSInfo As New ApuracaoDifAliqICMSInfo
 
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             objApuracaoDifAliqICMSInfo.Num_apd = Me.Num_apd
             objApuracaoDifAliqICMSInfo.Empresa_apd = Me.Empresa_apd
             objApuracaoDifAliqICMSInfo.Data_apd = Me.Data_apd

@@ -617,9 +617,9 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
     Public Function GetInfoData() As ApuracaoIRPJCSLLInfo
         Dim objApuracaoIRPJCSLLInfo As New ApuracaoIRPJCSLLInfo
 
-        ' BOF and EOF are both true only when there are no rows. In that case the method
+        ' BOF or EOF is true when there is no current row. In that case the method
         ' returns a new, empty info object.
-        If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) = False Then
+        If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) = False Then
 
             objApuracaoIRPJCSLLInfo.Num_aic = Me.Num_aic
 

@@ -691,9 +691,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLControleFinanceiro
 
         Dim objApuracaoIRPJCSLLControleFinanceiroInfo As Talledex.UAU.Repositorio.ApuracaoIRPJCSLLControleFinanceiroInfo = New Talledex.UAU.Repositorio.ApuracaoIRPJCSLLControleFinanceiroInfo()
 
-        ' With an empty set both BOF and EOF are True, and the info is returned with every
+        ' With no current row, BOF or EOF is True, and the info is returned with every
         ' field at its default value: 0 for numbers and Nothing for Conta_aiccf.
-        If ((Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False)) Then
+        If ((Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False)) Then
 
             objApuracaoIRPJCSLLControleFinanceiroInfo.Num_aiccf = Me.Num_aiccf
 

@@ -510,9 +510,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLDescontoProcesso
 
     Public Function GetInfoData() As ApuracaoIRPJCSLLDescontoProcessoInfo
         Dim objInfo As New ApuracaoIRPJCSLLDescontoProcessoInfo
-        ' The block is skipped only when BOF and EOF are both true, which ADO reports for an empty
-        ' recordset. The returned info then holds no values.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The block is skipped when BOF or EOF is true, which ADO reports when there is no current
+        ' row. The returned info then holds no values.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Num_aicdp = Num_aicdp
             ' A null column leaves the matching info field unset instead of copying a value.
             If MyBase.IsColumnNull("NumAicv_aicdp") Then

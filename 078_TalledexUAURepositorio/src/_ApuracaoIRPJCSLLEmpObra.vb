@@ -1551,9 +1551,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLEmpObra
 
     Public Function GetInfoData() As ApuracaoIRPJCSLLEmpObraInfo
         Dim objInfo As ApuracaoIRPJCSLLEmpObraInfo = New ApuracaoIRPJCSLLEmpObraInfo()
-        ' This is false only when EOF and BOF are both set, which means there are no rows. In
-        ' that case an Info with no values assigned is returned.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' This is false when EOF or BOF is set, which means there is no current row. In that
+        ' case an Info with no values assigned is returned.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             objInfo.Num_aiceo = Me.Num_aiceo
             If MyBase.IsColumnNull(ColumnNames.NumAic_aiceo) Then
                 MyBase.SetColumnNull(ColumnNames.NumAic_aiceo)

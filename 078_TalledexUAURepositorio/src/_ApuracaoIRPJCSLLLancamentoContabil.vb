@@ -1652,13 +1652,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLLancamentoContabil
 	#Region "Common data"
 	''' <summary>
 	''' Copies the current row into a new info object. The fields are left at their defaults
-	''' only when the view is both BOF and EOF, which happens when it has no rows.
+	''' when the view is at BOF or EOF, which happens when it has no current row.
 	''' </summary>
 	Public Function GetInfoData() As ApuracaoIRPJCSLLLancamentoContabilInfo
 
 		Dim objApuracaoIRPJCSLLLancamentoContabilInfo as ApuracaoIRPJCSLLLancamentoContabilInfo = new ApuracaoIRPJCSLLLancamentoContabilInfo()
 		
-		If ((Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF)) Then
+		If ((Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)) Then
 			objApuracaoIRPJCSLLLancamentoContabilInfo.Num_aiclc = Me.Num_aiclc
 			objApuracaoIRPJCSLLLancamentoContabilInfo.Empresa_aiclc = Me.Empresa_aiclc
 			objApuracaoIRPJCSLLLancamentoContabilInfo.NumAicv_aiclc = Me.NumAicv_aiclc

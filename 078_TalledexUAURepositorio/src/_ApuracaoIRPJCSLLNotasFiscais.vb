@@ -1220,9 +1220,9 @@ Public ReadOnly Property Joins() As JoinsProxy
 
         Dim objApuracaoIRPJCSLLNotasFiscaisInfo As ApuracaoIRPJCSLLNotasFiscaisInfo = New ApuracaoIRPJCSLLNotasFiscaisInfo
 
-        ' EOF and BOF both true means the recordset has no rows. In that case a blank info
-        ' with default values is returned instead of reading fields.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        ' EOF or BOF true means the recordset has no current row. In that case a blank
+        ' info with default values is returned instead of reading fields.
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
           Return objApuracaoIRPJCSLLNotasFiscaisInfo
         End If
 

@@ -408,9 +408,9 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
 		Dim objApuracaoIRPJCSLLRealInfo As New ApuracaoIRPJCSLLRealInfo
 
 
-		' An empty view has both BOF and EOF set. In that case a new info object with default
-		' values is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' With no current row the view has BOF or EOF set. In that case a new info object
+		' with default values is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 				objApuracaoIRPJCSLLRealInfo.Num_aicr = Num_aicr
 			

@@ -1017,9 +1017,9 @@ Public Function GetInfoData() As ApuracaoIRPJCSLLRealEmpObraInfo
 
     Dim objApuracaoIRPJCSLLRealEmpObraInfo As ApuracaoIRPJCSLLRealEmpObraInfo = New ApuracaoIRPJCSLLRealEmpObraInfo()
 
-	' Fields are copied unless the view is at both EOF and BOF. In that case an info with
+	' Fields are copied unless the view is at EOF or BOF. In that case an info with
 	' default values is returned, never Nothing.
-	If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+	If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 	    objApuracaoIRPJCSLLRealEmpObraInfo.Num_aicreo = Me.Num_aicreo 
 		objApuracaoIRPJCSLLRealEmpObraInfo.NumAicr_aicreo = Me.NumAicr_aicreo 
 		objApuracaoIRPJCSLLRealEmpObraInfo.Empresa_aicreo = Me.Empresa_aicreo 

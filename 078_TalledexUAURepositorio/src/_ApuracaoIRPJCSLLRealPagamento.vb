@@ -1108,14 +1108,14 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealPagamento
 #Region "Método GetInfoData"
 
     ''' <summary>
-    ''' Always returns a new Info. When the view is empty (BOF and EOF both set), its fields keep
-    ''' their defaults and Nothing is not returned.
+    ''' Always returns a new Info. When the view has no current row (BOF or EOF set), its fields
+    ''' keep their defaults and Nothing is not returned.
     ''' </summary>
     Public Function GetInfoData() As ApuracaoIRPJCSLLRealPagamentoInfo
 
         Dim objApuracaoIRPJCSLLRealPagamentoInfo As ApuracaoIRPJCSLLRealPagamentoInfo
         objApuracaoIRPJCSLLRealPagamentoInfo = New ApuracaoIRPJCSLLRealPagamentoInfo()
-        If Not (Me.DefaultView.EOF = True And Me.DefaultView.BOF = True) Then
+        If Not (Me.DefaultView.EOF = True Or Me.DefaultView.BOF = True) Then
 
               objApuracaoIRPJCSLLRealPagamentoInfo.Empresa_aicrp = Me.Empresa_aicrp
             objApuracaoIRPJCSLLRealPagamentoInfo.Obra_aicrp = Me.Obra_aicrp

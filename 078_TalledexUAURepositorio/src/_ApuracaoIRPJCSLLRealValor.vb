@@ -650,9 +650,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealValor
 	
 	Public Function GetInfoData() As ApuracaoIRPJCSLLRealValorInfo
 		Dim objApuracaoIRPJCSLLRealValor as ApuracaoIRPJCSLLRealValorInfo = new ApuracaoIRPJCSLLRealValorInfo()
- 		' Fields are read unless the set is empty, that is EOF and BOF both true; for an empty set
- 		' the returned info keeps its default values.
- 		If Not(DefaultView.EOF AndAlso DefaultView.BOF) Then
+ 		' Fields are read unless there is no current row, that is EOF or BOF true; then the
+ 		' returned info keeps its default values.
+ 		If Not(DefaultView.EOF OrElse DefaultView.BOF) Then
 			objApuracaoIRPJCSLLRealValor.Num_aicrv = Me.Num_aicrv
 			objApuracaoIRPJCSLLRealValor.NumAicr_aicrv = Me.NumAicr_aicrv
 			objApuracaoIRPJCSLLRealValor.Empresa_aicrv = Me.Empresa_aicrv

@@ -685,9 +685,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLTransfBco
     Public Function GetInfoData() As ApuracaoIRPJCSLLTransfBcoInfo
         Dim objApuracaoIRPJCSLLTransfBcoInfo As New ApuracaoIRPJCSLLTransfBcoInfo
 
-        ' Fields are copied unless EOF and BOF are both true, which is the case for an empty
-        ' recordset. In that case the returned object holds only default values.
-        If Not (DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' Fields are copied unless EOF or BOF is true, which is the case when there is no
+        ' current row. In that case the returned object holds only default values.
+        If Not (DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objApuracaoIRPJCSLLTransfBcoInfo.Num_aictb = Num_aictb
             objApuracaoIRPJCSLLTransfBcoInfo.NumAicv_aictb = NumAicv_aictb
             objApuracaoIRPJCSLLTransfBcoInfo.EmpresaTb_aictb = EmpresaTb_aictb

@@ -2929,12 +2929,12 @@ Public MustInherit Class _ApuracaoIRPJCSLLValor
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is empty, so both EOF and
-    ''' BOF are set, nothing is copied and the object keeps its default values.
+    ''' Copies the current row into a new info object. When there is no current row, so EOF or BOF
+    ''' is set, nothing is copied and the object keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As ApuracaoIRPJCSLLValorInfo
         Dim objInfo As New ApuracaoIRPJCSLLValorInfo()
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Num_aicv = Num_aicv
             objInfo.NumAic_aicv = NumAic_aicv
             objInfo.Mes_aicv = Mes_aicv

@@ -1468,9 +1468,9 @@ Public MustInherit Class _ApuracaoIRPJCSLLVendas
 	Public Function GetInfoData() As ApuracaoIRPJCSLLVendasInfo
 		Dim _objApuracaoIRPJCSLLVendasInfo as New ApuracaoIRPJCSLLVendasInfo()
 
-		' Copies unless the view is both EOF and BOF, which means an empty recordset. In that case
-		' the result keeps its defaults: 0 for numbers and Nothing for ObraVend_aicvd.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Copies unless the view is at EOF or BOF, which means there is no current row. In that
+		' case the result keeps its defaults: 0 for numbers and Nothing for ObraVend_aicvd.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			_objApuracaoIRPJCSLLVendasInfo.Num_aicvd = Me.Num_aicvd
 			_objApuracaoIRPJCSLLVendasInfo.NumAicv_aicvd = Me.NumAicv_aicvd
 			_objApuracaoIRPJCSLLVendasInfo.EmpresaVend_aicvd = Me.EmpresaVend_aicvd

@@ -735,9 +735,9 @@ Public MustInherit Class _ApuracaoPisCofinsEmpObra
     ''' </summary>
     Public Function GetInfoData() As ApuracaoPisCofinsEmpObraInfo
         Dim objInfo As New ApuracaoPisCofinsEmpObraInfo
-        ' ADO sets both EOF and BOF only when there are no records. Only in that case are the
+        ' ADO sets EOF or BOF when there is no current record. Only in that case are the
         ' fields skipped, and the returned object then holds default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                     objInfo.EmpresaApc_apceo = Me.EmpresaApc_apceo
 			objInfo.DataApc_apceo = Me.DataApc_apceo
 			objInfo.EmpresaFilha_apceo = Me.EmpresaFilha_apceo

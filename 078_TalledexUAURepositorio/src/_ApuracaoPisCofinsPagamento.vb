@@ -1332,9 +1332,9 @@ Public MustInherit Class _ApuracaoPisCofinsPagamento
 
 		Dim objApuracaoPisCofinsPagamentoInfo As New ApuracaoPisCofinsPagamentoInfo()
 
-		' The Info is filled unless the view is at both BOF and EOF, which means there are no
-		' rows. In that case the returned Info holds only default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The Info is filled unless the view is at BOF or EOF, which means there is no
+		' current row. In that case the returned Info holds only default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objApuracaoPisCofinsPagamentoInfo.EmpresaApc_apcp = Me.EmpresaApc_apcp
 			objApuracaoPisCofinsPagamentoInfo.DataApc_apcp = Me.DataApc_apcp

@@ -2230,10 +2230,9 @@ End Class
 	''' </summary>
 	Public Overloads Function GetInfoData() As AqFeriasInfo
 		Dim objAqFeriasInfo As New AqFeriasInfo()
-		' The condition is false only when BOF and EOF are both true, which ADO reports for an
-		' empty recordset. In that case the info comes back with just its defaults. Otherwise the
-		' current row is copied.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The condition is false when BOF or EOF is true, which ADO reports when there is no current row.
+		' In that case the info comes back with just its defaults. Otherwise the current row is copied.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objAqFeriasInfo.NumCapRH_AqF = Me.NumCapRH_AqF
 			objAqFeriasInfo.DataAnoAq_AqF = Me.DataAnoAq_AqF
 			objAqFeriasInfo.DataIni_AqF = Me.DataIni_AqF

@@ -634,12 +634,12 @@ Public Overridable Property s_Tamanho_abp() As String
 
 
 	''' <summary>
-	''' Builds an info object from the current row. When the recordset is both at BOF and at
-	''' EOF, as with no rows, the info object comes back with no values set.
+	''' Builds an info object from the current row. When the recordset is at BOF or at EOF,
+	''' with no current row, the info object comes back with no values set.
 	''' </summary>
 	Public Function GetInfoData() As ArquivoBancoPosicaoInfo
 		Dim objArquivoBancoPosicaoInfo As New ArquivoBancoPosicaoInfo()
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objArquivoBancoPosicaoInfo.Id_abp = Id_abp
 			objArquivoBancoPosicaoInfo.Banco_abp = Banco_abp
 			objArquivoBancoPosicaoInfo.DescricaoCampo_abp = DescricaoCampo_abp

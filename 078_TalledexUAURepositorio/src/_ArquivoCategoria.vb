@@ -812,9 +812,9 @@ Public MustInherit Class _ArquivoCategoria
     Public Function GetInfoData() As ArquivoCategoriaInfo
         Dim info As ArquivoCategoriaInfo = New ArquivoCategoriaInfo()
 
-        ' If the recordset is empty (both BOF and EOF), a blank info object is returned with
+        ' If there is no current row (BOF or EOF), a blank info object is returned with
         ' Num_arc 0, NumGru_arc 0 and Nome_arc Nothing.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then Return info
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then Return info
 
         info.Num_arc = Me.Num_arc
         info.Nome_arc = Me.Nome_arc

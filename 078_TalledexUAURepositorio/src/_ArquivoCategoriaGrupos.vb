@@ -830,14 +830,14 @@ Public MustInherit Class _ArquivoCategoriaGrupos
 	#End Region
 	#Region "GetInfoData"
 	''' <summary>
-	''' An empty recordset, where EOF and BOF are both set, yields an info object with default
-	''' field values.
+	''' With no current row, where EOF or BOF is set, an info object with default field values
+	''' is returned.
 	''' </summary>
 	Public Function GetInfoData() As ArquivoCategoriaGruposInfo
 
 		Dim objArquivoCategoriaGruposInfo as New ArquivoCategoriaGruposInfo
 
-		If Not me.DefaultView.EOF OrElse Not me.DefaultView.BOF Then
+		If Not me.DefaultView.EOF AndAlso Not me.DefaultView.BOF Then
 			objArquivoCategoriaGruposInfo.Num_acg = Me.Num_acg
 			objArquivoCategoriaGruposInfo.Nome_acg = Me.Nome_acg
 			

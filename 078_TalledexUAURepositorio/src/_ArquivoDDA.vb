@@ -1787,7 +1787,7 @@ Public MustInherit Class _ArquivoDDA
     Public Function GetInfoData() as ArquivoDDAInfo
         Dim objArquivoDDAInfo As ArquivoDDAInfo = new ArquivoDDAInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objArquivoDDAInfo.Id_dda = Me.Id_dda
             If MyBase.IsColumnNull("Empresa_dda") Then

@@ -1449,9 +1449,9 @@ Public MustInherit Class _ArquivoVinculadoConfig
     Public Function GetInfoData() As ArquivoVinculadoConfigInfo
         Dim objArquivoVinculadoConfigInfo As New ArquivoVinculadoConfigInfo()
 
-        ' This test fails only when the view is at both BOF and EOF, i.e. it has no rows. In that
+        ' This test fails when the view is at BOF or EOF, i.e. it has no current row. In that
         ' case the info comes back with its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objArquivoVinculadoConfigInfo.Num_avc = Me.Num_avc
 

@@ -1869,10 +1869,10 @@ Public MustInherit Class _ArquivosRetProcessados
     Public Function GetInfoData() As ArquivosRetProcessadosInfo
         Dim objArquivosRetProcessadosInfo As ArquivosRetProcessadosInfo = New ArquivosRetProcessadosInfo()
 
-        ' The condition is false only when EOF and BOF are both set, which ADO reports for an
-        ' empty recordset. In that case the info comes back with every field at its default value.
+        ' The condition is false when EOF or BOF is set, which ADO reports when there is no
+        ' current row. In that case the info comes back with every field at its default value.
         ' Otherwise the current row's values are copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objArquivosRetProcessadosInfo.ID_arp = Me.ID_arp
             objArquivosRetProcessadosInfo.NomeArquivo_arp = Me.NomeArquivo_arp
             objArquivosRetProcessadosInfo.OrigemLeitura_arp = Me.OrigemLeitura_arp

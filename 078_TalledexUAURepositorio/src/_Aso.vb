@@ -2240,11 +2240,10 @@ Public MustInherit Class _Aso
     Public Function GetInfoData() As AsoInfo
 
         Dim i_Columnames As New AsoInfo
-        ' The row fields are copied only when the recordset is not empty, that is, when it is
-        ' not at BOF and EOF at once. An empty recordset returns a new AsoInfo with only its
-        ' default values. Columns that are null in the row are not copied and keep the info
-        ' object's default.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' The row fields are copied only when there is a current row, that is, when the recordset is
+        ' at neither BOF nor EOF. Otherwise a new AsoInfo with only its default values is returned.
+        ' Columns that are null in the row are not copied and keep the info object's default.
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             i_Columnames.NumCapRH_Aso = Me.NumCapRH_Aso
             i_Columnames.DataEmissao_Aso = Me.DataEmissao_Aso
             If Me.IsColumnNull("DataProxExame_Aso") Then

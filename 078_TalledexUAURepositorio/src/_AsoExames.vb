@@ -1717,9 +1717,9 @@ Public MustInherit Class _AsoExames
 
     Public Function GetInfoData() As AsoExamesInfo
         Dim objAsoExamesInfo As New AsoExamesInfo()
-        ' A recordset with no rows is both at BOF and at EOF. In that case the returned object
-        ' keeps all its defaults, and no field is read from the current row.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' A recordset with no current row is at BOF or at EOF. In that case the returned
+        ' object keeps all its defaults, and no field is read.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objAsoExamesInfo.NumCapRH_eAso = Me.NumCapRH_eAso
             objAsoExamesInfo.NumAso_eAso = Me.NumAso_eAso
             objAsoExamesInfo.Numero_eAso = Me.Numero_eAso

@@ -973,14 +973,14 @@ End Function
    End Sub
 
    ''' <summary>
-   ''' Returns an info object filled from the current row. On an empty recordset, where both BOF
-   ''' and EOF are true, it returns an info object with nothing set.
+   ''' Returns an info object filled from the current row. With no current row, where BOF or EOF
+   ''' is true, it returns an info object with nothing set.
    ''' </summary>
    Public Function GetInfoData() As AsoMonitBiologicaInfo
 
        Dim objInfo As New AsoMonitBiologicaInfo()
        
-       If (Not DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+       If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
 	    objInfo.NumAso_mbAso = NumAso_mbAso
 	    objInfo.NumCapRH_mbAso = NumCapRH_mbAso
 	    objInfo.NumSeq_mbAso = NumSeq_mbAso

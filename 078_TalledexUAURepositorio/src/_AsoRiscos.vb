@@ -1075,9 +1075,9 @@ Private _aggregateClause As AggregateClause = Nothing
 	Public Function GetInfoData() As AsoRiscosInfo
 		Dim objAsoRiscosInfo As AsoRiscosInfo = New AsoRiscosInfo
 
-		' This is Not (EOF And BOF), so only an empty view, where both flags are true, skips
-		' the copy. In that case the caller gets an AsoRiscosInfo with default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This is Not (EOF Or BOF), so a view with no current row, where either flag is true,
+		' skips the copy. In that case the caller gets an AsoRiscosInfo with default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objAsoRiscosInfo.NumCapRH_rAso = NumCapRH_rAso
 			objAsoRiscosInfo.NumAso_rAso = NumAso_rAso
 			objAsoRiscosInfo.CodRiscos_rAso = CodRiscos_rAso

@@ -3313,7 +3313,7 @@ End Sub
 
 	' The fields are copied only when the cursor is on a row. Otherwise the Info is returned with
 	' all defaults.
-	If Not DefaultView.Eof OrElse Not DefaultView.Bof Then
+	If Not DefaultView.Eof AndAlso Not DefaultView.Bof Then
 		objAtendimentoInfo.Num_atd = Num_atd
 		objAtendimentoInfo.CodCateg_atd = CodCateg_atd
 		objAtendimentoInfo.Descr_atd = Descr_atd

@@ -1713,9 +1713,9 @@ End Sub
 
             Dim objAtendimentoParcProcInfo As AtendimentoParcProcInfo = New AtendimentoParcProcInfo()
 
-            ' Copying is skipped only when both EOF and BOF hold, which in ADO marks an empty
-            ' recordset. In that case the returned object keeps its default values.
-            If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+            ' Copying is skipped when EOF or BOF holds, which in ADO marks a position with no
+            ' current row. In that case the returned object keeps its default values.
+            If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 
                 objAtendimentoParcProcInfo.NumAtd_app = Me.NumAtd_app
                 objAtendimentoParcProcInfo.Num_app = Me.Num_app

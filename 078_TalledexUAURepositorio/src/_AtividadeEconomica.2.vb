@@ -163,12 +163,12 @@ Partial Public Class _AtividadeEconomica
 	End Sub
 
 	''' <summary>
-	''' Returns an empty info object only when the set has no rows, which is when both EOF and BOF
-	''' are true. Null optional columns are left unset in the result.
+	''' Returns an empty info object when there is no current row, which is when EOF or BOF is
+	''' true. Null optional columns are left unset in the result.
 	''' </summary>
 	Public Function GetInfoData() As AtividadeEconomicaInfo
 		Dim objInfo As New AtividadeEconomicaInfo
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objInfo.Codigo_aec = Me.Codigo_aec
 			objInfo.Descricao_aec = Me.Descricao_aec

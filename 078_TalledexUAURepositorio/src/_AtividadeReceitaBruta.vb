@@ -1269,9 +1269,9 @@ Public MustInherit Class _AtividadeReceitaBruta
     Public Function GetInfoData() As AtividadeReceitaBrutaInfo
         Dim objAtividadeReceitaBrutaInfo As New AtividadeReceitaBrutaInfo()
 
-        ' The condition is false only when the cursor is at both BOF and EOF, which ADO reports
-        ' for an empty recordset. In that case the Info comes back with default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The condition is false when the cursor is at BOF or EOF, which ADO reports when there
+        ' is no current row. In that case the Info comes back with default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objAtividadeReceitaBrutaInfo.Codigo_arb = Codigo_arb
             objAtividadeReceitaBrutaInfo.Descr_arb = Descr_arb
             If IsColumnNull("NCM_arb") Then

@@ -1415,9 +1415,9 @@ End Class
        
         Dim objAtividadeShoppingInfo As New AtividadeShoppingInfo
 
-         ' The condition is true unless EOF and BOF are both set, which happens only for an
-         ' empty row set. In that case an unfilled info object is returned.
-         If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+         ' The condition is true unless EOF or BOF is set, which happens when there is no
+         ' current row. In that case an unfilled info object is returned.
+         If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
              objAtividadeShoppingInfo.Cod_atvs = Me.Cod_atvs
              objAtividadeShoppingInfo.Desc_atvs = Me.Desc_atvs
              objAtividadeShoppingInfo.NumMix_atvs = Me.NumMix_atvs

@@ -1050,9 +1050,9 @@ Public MustInherit Class _AuditoriaContabil
 
 		Dim objAuditoriaContabilInfo As New AuditoriaContabilInfo
 
-		' When the loaded set is empty, both EOF and BOF are true and the returned info keeps
-		' its default values.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' When there is no current row, EOF or BOF is true and the returned info keeps its
+		' default values.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objAuditoriaContabilInfo.Num_audc = Num_audc
 			objAuditoriaContabilInfo.DataVisao_audc = DataVisao_audc
 			objAuditoriaContabilInfo.Tipo_audc = Tipo_audc

@@ -1306,9 +1306,9 @@ Public MustInherit Class _AuditoriaContabilContaContabil
 
         Dim info As New AuditoriaContabilContaContabilInfo()
 
-        ' This is false only when BOF and EOF are both true, which is the empty-recordset case.
-        ' Then the caller gets an Info with default values, not Nothing.
-        If  Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when BOF or EOF is true, that is, when there is no current row. Then
+        ' the caller gets an Info with default values, not Nothing.
+        If  Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			info.NumAudc_acc = NumAudc_acc
 			

@@ -963,10 +963,10 @@ Public MustInherit Class _AuditoriaContabilContasAPagar
 
 		Dim objAuditoriaContabilContasAPagarInfo As AuditoriaContabilContasAPagarInfo = New AuditoriaContabilContasAPagarInfo
 
-		' Fields are copied unless EOF and BOF are both true, which is the empty recordset. In
-		' that case the returned Info keeps its default values. The function never returns
+		' Fields are copied unless EOF or BOF is true, that is, when there is no current row.
+		' In that case the returned Info keeps its default values. The function never returns
 		' Nothing, so callers cannot detect "no row" with a Nothing check.
-		If Not CType(DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(DefaultView, UAUADODB.RecordsetClass).BOF Then
+		If Not CType(DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(DefaultView, UAUADODB.RecordsetClass).BOF Then
 
 			objAuditoriaContabilContasAPagarInfo.Empresa_acca = Empresa_acca
 			objAuditoriaContabilContasAPagarInfo.Obra_acca = Obra_acca

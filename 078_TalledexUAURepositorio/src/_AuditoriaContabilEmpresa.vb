@@ -1223,7 +1223,7 @@ Public MustInherit Class _AuditoriaContabilEmpresa
 		Dim objAuditoriaContabilEmpresaInfo As AuditoriaContabilEmpresaInfo = New AuditoriaContabilEmpresaInfo
 
 		'---se for eof
-		If Not ((Me.DefaultView.EOF) And (Me.DefaultView.BOF)) Then
+		If Not ((Me.DefaultView.EOF) Or (Me.DefaultView.BOF)) Then
 			objAuditoriaContabilEmpresaInfo.NumAudc_ace = Me.NumAudc_ace
 			objAuditoriaContabilEmpresaInfo.Empresa_ace = Me.Empresa_ace
 			objAuditoriaContabilEmpresaInfo.Ano_ace = Me.Ano_ace

@@ -545,9 +545,9 @@ Public MustInherit Class _AuditoriaContabilObra
 	Public Function GetInfoData() As AuditoriaContabilObraInfo
 		Dim objAuditoriaContabilObraInfo as New AuditoriaContabilObraInfo()
 
-		' An empty Info object is returned only when BOF and EOF are both true, which ADO uses for
-		' a recordset with no rows.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' An empty Info object is returned when BOF or EOF is true, which ADO uses when there is
+		' no current row.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			objAuditoriaContabilObraInfo.NumAudc_aco = NumAudc_aco
 			objAuditoriaContabilObraInfo.Empresa_aco = Empresa_aco

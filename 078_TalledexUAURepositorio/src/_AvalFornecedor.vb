@@ -2630,9 +2630,9 @@ Public MustInherit Class _AvalFornecedor
 
         Dim objAvalFornecedorInfo As New AvalFornecedorInfo
 
-        ' An empty recordset is both BOF and EOF; in that case the returned object holds only
-        ' defaults.
-        If Not (Me.DefaultView.EOF = True AndAlso Me.DefaultView.BOF = True) Then
+        ' With no current row the recordset is at BOF or EOF; in that case the returned
+        ' object holds only defaults.
+        If Not (Me.DefaultView.EOF = True OrElse Me.DefaultView.BOF = True) Then
 
             objAvalFornecedorInfo.Num_AvalFor = Num_AvalFor
             objAvalFornecedorInfo.CodPes_AvalFor = CodPes_AvalFor

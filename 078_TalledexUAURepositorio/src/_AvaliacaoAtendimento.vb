@@ -489,9 +489,9 @@ Public MustInherit Class _AvaliacaoAtendimento
 	
 		Dim objInfoDados As New AvaliacaoAtendimentoInfo()
 		
-		' Only an empty view, where EOF and BOF are both true, skips the copy and returns a
-		' blank info object.
-		If NOT Me.DefaultView.EOF OrElse NOT Me.DefaultView.BOF Then
+		' Only a view with no current row, where EOF or BOF is true, skips the copy and
+		' returns a blank info object.
+		If NOT Me.DefaultView.EOF AndAlso NOT Me.DefaultView.BOF Then
    			
 			objInfoDados.Num_aa = Me.Num_aa
 

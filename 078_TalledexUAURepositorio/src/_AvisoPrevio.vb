@@ -2342,15 +2342,15 @@ End Property
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. Only a recordset that is both BOF and EOF
-    ''' (that is, empty) makes the test false, and then an info with default values is returned.
+    ''' Copies the current row into a new info object. Only a recordset at BOF or EOF (that is, with
+    ''' no current row) makes the test false, and then an info with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As AvisoPrevioInfo
 
         Dim objAvisoPrevioInfo As AvisoPrevioInfo
         objAvisoPrevioInfo = New AvisoPrevioInfo
 
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
             objAvisoPrevioInfo.NumCapRH_AvPr = Me.NumCapRH_AvPr
             objAvisoPrevioInfo.NumSeq_AvPr = Me.NumSeq_AvPr

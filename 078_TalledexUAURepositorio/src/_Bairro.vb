@@ -1558,9 +1558,9 @@ End Class
 
         Dim objBairroInfo As New BairroInfo()
 
-        ' Fields are copied unless the recordset is at both EOF and BOF, which means it is empty.
-        ' On an empty recordset the returned object keeps its defaults.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' Fields are copied unless the recordset is at EOF or BOF, which means it has no current
+        ' row. Then the returned object keeps its defaults.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objBairroInfo.Num_brr = Me.Num_brr
             If Me.IsColumnNull(ColumnNames.NumCid_brr) Then
                 SetColumnNull(ColumnNames.NumCid_brr)

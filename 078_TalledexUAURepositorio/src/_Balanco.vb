@@ -1506,7 +1506,7 @@ Public MustInherit Class _Balanco
     ''' </summary>
     Public Function GetInfoData() As BalancoInfo
         Dim Info As New BalancoInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 						
             Info.NumMsc_bal = Me.NumMsc_bal
             Info.Ano_bal = Me.Ano_bal

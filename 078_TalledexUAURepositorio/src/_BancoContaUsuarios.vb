@@ -1270,9 +1270,9 @@ If objBancoContaUsuariosInfo.DataCad_BcoCont  =  "#12:00:00 AM#" Then ValoresInv
 
         Dim objBancoContaUsuariosInfo As New BancoContaUsuariosInfo
 
-        ' The condition is false only when the view is at both BOF and EOF, which ADO reports for
-        ' an empty recordset. In that case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when the view is at BOF or EOF, which ADO reports when there is
+        ' no current row. In that case the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			  objBancoContaUsuariosInfo.Empresa_BcoCont = Empresa_BcoCont
 			  objBancoContaUsuariosInfo.Conta_BcoCont = Conta_BcoCont

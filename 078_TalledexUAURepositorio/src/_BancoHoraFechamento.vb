@@ -463,7 +463,7 @@ Public MustInherit Class _BancoHoraFechamento
 
 		'Caso exista linha selecionada, retorna a linha corrente em objBancoHoraFechamentoInfo
 		'Caso contrario retorna objBancoHoraFechamentoInfo vazio dispensar verificacao se objBancoHoraFechamentoInfo esta vazio (VerificaVazio)
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objBancoHoraFechamentoInfo.Num_bchf = Num_bchf 
 			objBancoHoraFechamentoInfo.Numbh_bchf = Numbh_bchf 
 			objBancoHoraFechamentoInfo.MesFechamento_bchf = MesFechamento_bchf 

@@ -1859,9 +1859,9 @@ Public MustInherit Class _BancoHoraSindicato
 
         Dim objReturn As BancoHoraSindicatoInfo = New BancoHoraSindicatoInfo
 
-        ' Fields are copied unless the recordset is at both BOF and EOF. In that case the info
-        ' comes back with its default values.
-        If (Not Me.DefaultView.EOF()) OrElse (Not Me.DefaultView.BOF()) Then
+        ' Fields are copied unless the recordset is at BOF or EOF. In that case the info comes
+        ' back with its default values.
+        If (Not Me.DefaultView.EOF()) AndAlso (Not Me.DefaultView.BOF()) Then
 
             objReturn.Num_bhs = Me.Num_bhs
 

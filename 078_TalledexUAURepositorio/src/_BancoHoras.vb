@@ -907,14 +907,13 @@ Public MustInherit Class _BancoHoras
     End Sub
 #End Region
     ''' <summary>
-    ''' Copies the current row into a new info. The test is false only when EOF and BOF are both
-    ''' set, which means the recordset is empty. In that case a fresh info with default values
-    ''' is returned.
+    ''' Copies the current row into a new info. The test is false when EOF or BOF is set, which
+    ''' means there is no current row. In that case a fresh info with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As BancoHorasInfo
         Dim objBancoHorasInfo As New BancoHorasInfo
 
-        If (Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF)) Then
+        If (Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF)) Then
             objBancoHorasInfo.Codigo_bch = Me.Codigo_bch
             objBancoHorasInfo.Descricao_bch = Me.Descricao_bch
             objBancoHorasInfo.InicioVigencia_bch = Me.InicioVigencia_bch

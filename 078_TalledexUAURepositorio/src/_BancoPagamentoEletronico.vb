@@ -598,8 +598,8 @@ Public MustInherit Class _BancoPagamentoEletronico
 
         Dim objBancoPagamentoEletronicoInfo As BancoPagamentoEletronicoInfo = New BancoPagamentoEletronicoInfo()
 
-        ' An empty info comes back only when the view is at both BOF and EOF.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' An empty info comes back when the view is at BOF or EOF.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objBancoPagamentoEletronicoInfo.Banco_bpe = Me.Banco_bpe
             objBancoPagamentoEletronicoInfo.Numero_bpe = Me.Numero_bpe

@@ -1325,9 +1325,9 @@ Public MustInherit Class _Bancos
 	Public Function GetInfoData() As BancosInfo
 		Dim objBancosInfo As New BancosInfo
 
-		' EOF and BOF are both true only when no row exists. In that case a new BancosInfo is
+		' EOF or BOF is true when no row is current. In that case a new BancosInfo is
 		' returned with none of its fields copied.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 			objBancosInfo.Numero_banco = Numero_banco
 			objBancosInfo.Nome_banco = Nome_banco

@@ -2012,13 +2012,12 @@ Public MustInherit Class _BlocoEmpreend
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The guard is false only when BOF and EOF are
-    ''' both true, which ADO reports for an empty recordset. In that case the info is returned with
-    ''' default values.
+    ''' Copies the current row into a new info object. The guard is false when BOF or EOF is true, which
+    ''' ADO reports when there is no current row. In that case the info is returned with default values.
     ''' </summary>
     Public Function GetInfoData() As BlocoEmpreendInfo
         Dim objBlocoEmpreendInfo As New BlocoEmpreendInfo
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objBlocoEmpreendInfo.Num_Bloco = Num_Bloco
             objBlocoEmpreendInfo.Cod_Bloco = Cod_Bloco
             objBlocoEmpreendInfo.Descricao_Bloco = Descricao_Bloco

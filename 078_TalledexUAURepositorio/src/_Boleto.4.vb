@@ -387,9 +387,10 @@ objBoletoInfoKey.Banco_Bol = objBoletoInfo.Banco_Bol
 
         Dim objBoletoInfo As New BoletoInfo
 
-        ' The copy is skipped only when the view is both Bof and Eof, as for an empty
-        ' recordset. In that case a new BoletoInfo with its default values is returned.
-        If Not Me.DefaultView.Eof Or Not Me.DefaultView.Bof Then
+        ' The copy is skipped when the view is at Bof or Eof, where there is no current
+        ' row, as for an empty recordset. In that case a new BoletoInfo with its default
+        ' values is returned.
+        If Not Me.DefaultView.Eof And Not Me.DefaultView.Bof Then
             ' Key columns and the columns read without a null check below are always copied
             ' from the current row.
             objBoletoInfo.SeuNum_Bol = Me.SeuNum_Bol

@@ -361,9 +361,9 @@ Partial Public MustInherit Class _BoletoConfirmado
     ''' </summary>
     Public Function GetInfoData() As BoletoConfirmadoInfo
         Dim objBoletoConfirmadoInfo As New BoletoConfirmadoInfo
-        ' The branch is skipped only when EOF and BOF are both set, which ADO reports for an empty
-        ' recordset. In that case the caller gets a new, unfilled info.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' The branch is skipped when EOF or BOF is set, which ADO reports when there is no current
+        ' row. In that case the caller gets a new, unfilled info.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             ' The key fields, DataGera_Bol, StatusBanco_Bol, EnviaPorEmail_bol, Origem_bol,
             ' RegistroOnLine_Bol and OrigemBoleto_bol are read without a null check, so they are
             ' expected to hold values in the current row.

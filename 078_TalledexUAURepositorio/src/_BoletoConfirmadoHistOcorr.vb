@@ -1907,12 +1907,12 @@ Public MustInherit Class _BoletoConfirmadoHistOcorr
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. When the loaded rows are empty (BOF and EOF
-	''' both true), the object comes back with every field at its default.
+	''' Copies the current row into a new info object. When there is no current row (BOF or EOF
+	''' true), the object comes back with every field at its default.
 	''' </summary>
 	Public Function GetInfoData() As BoletoConfirmadoHistOcorrInfo
 		Dim info As New BoletoConfirmadoHistOcorrInfo
-		If DefaultView.EOF AndAlso DefaultView.BOF Then
+		If DefaultView.EOF OrElse DefaultView.BOF Then
 		Else
 			info.Num_bcho = Num_bcho
 			info.SeuNum_bcho = SeuNum_bcho

@@ -944,15 +944,14 @@ Public MustInherit Class _BoletoConfirmadoHistOcorrMotivo
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is empty (both BOF and EOF)
-    ''' it returns an info object with default values.
+    ''' Copies the current row into a new info object. When the view has no current row (BOF or
+    ''' EOF) it returns an info object with default values.
     ''' </summary>
     Public Function GetInfoData() As BoletoConfirmadoHistOcorrMotivoInfo
 
         Dim objRet As BoletoConfirmadoHistOcorrMotivoInfo = New BoletoConfirmadoHistOcorrMotivoInfo
-        ' BOF and EOF are both true only when there are no rows, so any loaded row is read
-        ' even if the cursor sits at one end.
-        If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) = False Then
+        ' BOF or EOF is true when there is no current row, and then nothing is read.
+        If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) = False Then
 
             objRet.NumBcho_bchm = Me.NumBcho_bchm
             objRet.Num_bchm = Me.Num_bchm

@@ -1466,9 +1466,9 @@ Public MustInherit Class _BoletoConfirmadoSplit
 	''' </summary>
 	Public Function GetInfoData() As BoletoConfirmadoSplitInfo
 		Dim objBoletoConfirmadoSplitInfo As New BoletoConfirmadoSplitInfo()
-		' The copy runs unless the view is both at BOF and at EOF, which is the case for an empty
-		' row set. With no rows, the returned info object has none of its fields set.
-		If not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then		
+		' The copy runs unless the view is at BOF or at EOF, where there is no current row. With
+		' no current row, the returned info object has none of its fields set.
+		If not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then		
 			objBoletoConfirmadoSplitInfo.Num_bcs = Me.Num_bcs
 			objBoletoConfirmadoSplitInfo.SeuNum_bcs = Me.SeuNum_bcs
 			objBoletoConfirmadoSplitInfo.Banco_bcs = Me.Banco_bcs

@@ -193,13 +193,13 @@ Partial Public Class _BoletoHibrido
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. An empty record set (EOF and BOF both
-    ''' true) gives an info object with no fields set.
+    ''' Copies the current row into a new info object. With no current row (EOF or BOF true)
+    ''' it gives an info object with no fields set.
     ''' </summary>
     Public Function GetInfoData() As BoletoHibridoInfo
         Dim objBoletoHibridoInfo As BoletoHibridoInfo = New BoletoHibridoInfo()
 
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objBoletoHibridoInfo.ID_bhc = Me.ID_bhc
             objBoletoHibridoInfo.Banco_bhc = Me.Banco_bhc

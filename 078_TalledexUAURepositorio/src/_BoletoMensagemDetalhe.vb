@@ -1011,7 +1011,7 @@ Public MustInherit Class _BoletoMensagemDetalhe
     Public Function GetInfoData() As BoletoMensagemDetalheInfo
         Dim objTmp as New BoletoMensagemDetalheInfo
         ' Garantir que existam dados no Defaultview
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             ' Apenas as colunas selected irão sofres alterações, assim sendo o objeto
             ' será alterado com todas as informações disponíveis.  
             objTmp.BancoBol_bmd = Me.BancoBol_bmd

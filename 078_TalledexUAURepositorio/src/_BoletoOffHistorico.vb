@@ -1226,9 +1226,9 @@ Public MustInherit Class _BoletoOffHistorico
     Public Function GetInfoData() As BoletoOffHistoricoInfo
         Dim objBoletoOffHistoricoInfo As BoletoOffHistoricoInfo = New BoletoOffHistoricoInfo()
 
-        ' When the set is empty (both BOF and EOF), a new info object with default values is
-        ' returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' When there is no current row (BOF or EOF), a new info object with default values
+        ' is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objBoletoOffHistoricoInfo.Num_bhist = Me.Num_bhist
             objBoletoOffHistoricoInfo.SeuNum_bhist = Me.SeuNum_bhist

@@ -1619,9 +1619,9 @@ Public MustInherit Class _CAGED
     End Sub
     Public Function GetInfoData() As CAGEDInfo
         Dim info As CAGEDInfo = New CAGEDInfo()
-        ' Fields are read only when the view is not at BOF and EOF together, which is the
-        ' empty-set case. With no rows, an empty CAGEDInfo is returned.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' Fields are read only when the view is at neither BOF nor EOF. With no current
+        ' row, an empty CAGEDInfo is returned.
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             info.NumCapRH_caged = Me.NumCapRH_caged
             info.Data_caged = Me.Data_caged
             info.TipoEnvio_caged = Me.TipoEnvio_caged

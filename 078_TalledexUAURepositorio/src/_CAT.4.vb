@@ -584,10 +584,9 @@ Partial Public MustInherit Class _CAT
 	''' </summary>
 	Public Function GetInfoData() As CATInfo
 		GetInfoData = New CATInfo
-		' The block is skipped only when EOF and BOF are both true, which ADODB reports for a
-		' recordset with no rows. Being on EOF alone does not skip it, so the current position has
-		' to be on a record before this is called.
-		If (Not DefaultView.EOF OrElse Not DefaultView.BOF) Then
+		' The block is skipped when EOF or BOF is true, which ADODB reports when there is no
+		' current record.
+		If (Not DefaultView.EOF AndAlso Not DefaultView.BOF) Then
 			' Fields copied without an IsColumnNull check, like this one, are read directly from
 			' the property. Only the columns wrapped in an If below are guarded against null.
 			GetInfoData.NumCapRH_cat = NumCapRH_cat

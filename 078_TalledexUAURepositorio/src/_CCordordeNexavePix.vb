@@ -1441,9 +1441,9 @@ Public Class ColumnNames
 
 		Dim objCCordordeNexavePixInfo As CCordordeNexavePixInfo = new CCordordeNexavePixInfo()
 
-		' This condition is false only when the view is both BOF and EOF, which is how an
-		' empty set shows. In that case a blank info object is returned.
-		If Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF Then
+		' This condition is false when the view is at BOF or EOF, which is how a missing
+		' current row shows. In that case a blank info object is returned.
+		If Not Me.DefaultView.EOF And Not Me.DefaultView.BOF Then
 			objCCordordeNexavePixInfo.Empresa_cpix = Me.Empresa_cpix
 			objCCordordeNexavePixInfo.Banco_cpix = Me.Banco_cpix
 			objCCordordeNexavePixInfo.Conta_cpix = Me.Conta_cpix

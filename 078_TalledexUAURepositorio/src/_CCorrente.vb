@@ -3274,7 +3274,7 @@ End Sub
 
        Dim myInfoObj As CCorrenteInfo = New CCorrenteInfo()
 
-       If Not DirectCast(Me.DefaultView, RecordsetClass).EOF OrElse Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
+       If Not DirectCast(Me.DefaultView, RecordsetClass).EOF AndAlso Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
            myInfoObj.Numero_banco = Me.Numero_banco
            myInfoObj.Conta_banco = Me.Conta_banco
            myInfoObj.Empresa_banco = Me.Empresa_banco

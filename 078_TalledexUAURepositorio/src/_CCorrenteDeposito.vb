@@ -1147,9 +1147,9 @@ Public MustInherit Class _CCorrenteDeposito
     Public Function GetInfoData() As CCorrenteDepositoInfo
         Dim objCCorrenteDepositoInfo As New CCorrenteDepositoInfo()
         With objCCorrenteDepositoInfo
-            ' With an empty recordset (BOF and EOF both true), the Info is returned with its
-            ' default values and nothing is read.
-            If MyBase.DefaultView.EOF AndAlso MyBase.DefaultView.BOF Then
+            ' With no current row (BOF or EOF true), the Info is returned with its default
+            ' values and nothing is read.
+            If MyBase.DefaultView.EOF OrElse MyBase.DefaultView.BOF Then
             Else
                 .Empresa_ccd = Me.Empresa_ccd
                 .NumeroBanco_ccd = Me.NumeroBanco_ccd

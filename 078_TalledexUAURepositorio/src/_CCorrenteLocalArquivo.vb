@@ -1308,9 +1308,9 @@ Public MustInherit Class _CCorrenteLocalArquivo
 	
 		Dim objCCorrenteLocalArquivoInfo as new CCorrenteLocalArquivoInfo()
 
-		' The fields are copied unless the recordset is both at EOF and at BOF, which is how ADO
-		' reports an empty set. For an empty set a blank Info with default values is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then			
+		' The fields are copied unless the recordset is at EOF or at BOF, which is how ADO reports
+		' that there is no current row. Then a blank Info with default values is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then			
 			objCCorrenteLocalArquivoInfo.Empresa_cla = Empresa_cla
 			objCCorrenteLocalArquivoInfo.Numero_cla = Numero_cla
 			objCCorrenteLocalArquivoInfo.Conta_cla = Conta_cla

@@ -552,14 +552,14 @@ Public MustInherit Class _CFOP
     End Sub
 
     ''' <summary>
-    ''' This reads the current row into a new info object. An empty set, where both BOF and EOF
-    ''' are set, returns an info object with no values assigned.
+    ''' This reads the current row into a new info object. With no current row, where BOF or
+    ''' EOF is set, it returns an info object with no values assigned.
     ''' </summary>
     Public Function GetInfoData() As CFOPInfo
 
         Dim objCFOPInfo As CFOPInfo = New CFOPInfo()
 
-        If Me.DefaultView.EOF.Equals(False) OrElse Me.DefaultView.BOF.Equals(False) Then
+        If Me.DefaultView.EOF.Equals(False) AndAlso Me.DefaultView.BOF.Equals(False) Then
 
             objCFOPInfo.CodFiscal_cfop = Me.CodFiscal_cfop
 

@@ -3064,7 +3064,7 @@ Public MustInherit Class _CInsOrca
 
 		Dim objCInsOrcaInfo As New CInsOrcaInfo
 
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objCInsOrcaInfo.Empresa_cio = Me.Empresa_cio
 			objCInsOrcaInfo.Obra_cio = Me.Obra_cio
 			objCInsOrcaInfo.NumOrca_cio = Me.NumOrca_cio

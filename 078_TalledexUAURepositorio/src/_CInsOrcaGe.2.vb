@@ -255,13 +255,13 @@ Partial Public Class _CInsOrcaGe
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. With no rows, EOF and BOF are both set, and
+    ''' Copies the current row into a new info object. With no current row, EOF or BOF is set, and
     ''' the new object comes back with its defaults.
     ''' </summary>
     Public Function GetInfoData() As CInsOrcaGeInfo
         Dim objCInsOrcaGeInfo As New CInsOrcaGeInfo()
 
-        If DefaultView.EOF And DefaultView.BOF Then
+        If DefaultView.EOF Or DefaultView.BOF Then
             Return objCInsOrcaGeInfo
         End If
 

@@ -2277,9 +2277,9 @@ Public MustInherit Class _CadastroEmpreendimento
     'FUNÇÃO PUBLICA PARA ATRIBUIR OS DADOS DO BANCO PARA A INFO/OBJETO
     Public Function GetInfoData() As CadastroEmpreendimentoInfo
         Dim objCadastroEmpreendimentoInfo As New CadastroEmpreendimentoInfo
-        ' EOF and BOF are both true only on an empty row set. In that case a fresh info with
+        ' EOF or BOF is true when there is no current row. In that case a fresh info with
         ' default values is returned. Otherwise the current row is read.
-        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+        If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
             ' The key columns are copied without a null check. Null columns further down are
             ' left unassigned in the returned info.
             objCadastroEmpreendimentoInfo.Num_Empree = Me.Num_Empree

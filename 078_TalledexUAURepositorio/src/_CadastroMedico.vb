@@ -1261,9 +1261,9 @@ End Class
 	Public Function GetInfoData() As CadastroMedicoInfo
 		Dim objCadastroMedicoInfo As CadastroMedicoInfo = New CadastroMedicoInfo
 		
-		' Fields are copied unless the view is both BOF and EOF, that is, empty. In that case the
-		' returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless the view is at BOF or EOF, that is, with no current row. In
+		' that case the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objCadastroMedicoInfo.CRM_cMed= Me.CRM_cMed
 			
 			objCadastroMedicoInfo.UF_cMed= Me.UF_cMed

@@ -943,9 +943,9 @@ Public MustInherit Class _CadastroUF
 
     Public Function GetInfoData() As CadastroUFInfo
         Dim objCadastroUFInfo As CadastroUFInfo = New CadastroUFInfo()
-        ' The info is filled unless the recordset is both BOF and EOF, which is the state of a
-        ' recordset with no rows. In that case an empty CadastroUFInfo is returned.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The info is filled unless the recordset is at BOF or EOF, which is the state of a
+        ' recordset with no current row. In that case an empty CadastroUFInfo is returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objCadastroUFInfo.Desc_uf = Me.Desc_uf
             ' For a NULL column the info's field is left unassigned.
             If MyBase.IsColumnNull("CodIBGE_uf") Then

@@ -2415,15 +2415,15 @@ Public MustInherit Class _CaixaObra
 		End Sub
 		
 		''' <summary>
-		''' Copies the current row into a new info object. EOF and BOF are both true only when no
-		''' rows are loaded, and then the object comes back with its defaults. A null column leaves
-		''' the matching info field at its default.
+		''' Copies the current row into a new info object. EOF or BOF is true when no row is
+		''' current, and then the object comes back with its defaults. A null column leaves the
+		''' matching info field at its default.
 		''' </summary>
 		Public Function GetInfoData() As CaixaObraInfo
 		
 			Dim objCaixaObraInfo As New CaixaObraInfo
 			
-			If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then	
+			If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then	
 				objCaixaObraInfo.Num_Cx = Me.Num_Cx
 				objCaixaObraInfo.CodPes_Cx = Me.CodPes_Cx
 				objCaixaObraInfo.Empresa_Cx = Me.Empresa_Cx

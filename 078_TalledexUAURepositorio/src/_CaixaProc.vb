@@ -1168,9 +1168,9 @@ Public MustInherit Class _CaixaProc
 	Public Function GetInfoData() As CaixaProcInfo
 		Dim objCaixaProcInfo As New CaixaProcInfo()
 
-		' An empty view has both BOF and EOF set, and then the returned info object has no values
-		' assigned.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' A view with no current row has BOF or EOF set, and then the returned info object has no
+		' values assigned.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			 
 				objCaixaProcInfo.NumProc_CxProc = NumProc_CxProc 
 				objCaixaProcInfo.NumCx_CxProc = NumCx_CxProc 

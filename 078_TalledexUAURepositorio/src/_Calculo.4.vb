@@ -367,13 +367,13 @@ Partial Public MustInherit Class _Calculo
 
     ''' <summary>
     ''' Builds a CalculoInfo from the current row of the record set. Nothing is copied when the
-    ''' record set is at both BOF and EOF, which is the case when it has no rows. The caller
+    ''' record set is at BOF or EOF, which is the case when it has no current row. The caller
     ''' then gets a new CalculoInfo with no field assigned, not even the key.
     ''' </summary>
     Public Function GetInfoData() As CalculoInfo
         Dim objCalculoInfo As New CalculoInfo
 
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             ' The key and the columns without a null check are read straight from the row:
             ' QtdeHora_Cal, QtdeHExtra_Cal, DataPrevistaPgto_Cal, ValSalBase_Cal and
             ' Reintegrado_Cal.

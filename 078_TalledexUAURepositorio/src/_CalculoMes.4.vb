@@ -454,10 +454,9 @@ Partial Public MustInherit Class _CalculoMes
 
         Dim objInfo As New CalculoMesInfo
 
-        ' This test is false only when the view is at both BOF and EOF, which means the
-        ' recordset is empty. In that case objInfo comes back with none of its properties
-        ' assigned.
-        If ((Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF)) Then
+        ' This test is false when the view is at BOF or EOF, which means there is no current
+        ' row. In that case objInfo comes back with none of its properties assigned.
+        If ((Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)) Then
 
             ' The two key columns are read without a null check, matching AddNew, where they
             ' are always assigned.
@@ -744,8 +743,8 @@ Partial Public MustInherit Class _CalculoMes
 
         End If
 
-        ' This return is reached on every path. When the recordset is empty, the object is
-        ' returned as constructed.
+        ' This return is reached on every path. When there is no current row, the object
+        ' is returned as constructed.
         Return objInfo
 
     End Function

@@ -1398,7 +1398,7 @@ Public MustInherit Class _CalculoReajuste
     Public Function GetInfoData() As CalculoReajusteInfo
         Dim infoObj As New CalculoReajusteInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             infoObj.NumCapRH_CalReaj = Me.NumCapRH_CalReaj
             infoObj.DataFolha_CalReaj = Me.DataFolha_CalReaj
             If MyBase.IsColumnNull("ValLiquido_CalReaj") Then

@@ -257,9 +257,9 @@ Partial Public MustInherit Class _CampanhaDesconto
     Public Function GetInfoData() As CampanhaDescontoInfo
         Dim objCampanhaDescontoInfo As New CampanhaDescontoInfo()
 
-        ' The info is filled unless the set is empty, meaning BOF and EOF are both true. On an
-        ' empty set every field keeps the default of a new CampanhaDescontoInfo.
-        If (DefaultView.EOF = False OrElse DefaultView.BOF = False) Then
+        ' The info is filled unless there is no current row, meaning BOF or EOF is true. Then
+        ' every field keeps the default of a new CampanhaDescontoInfo.
+        If (DefaultView.EOF = False AndAlso DefaultView.BOF = False) Then
 
             objCampanhaDescontoInfo.Num_cd = Me.Num_cd
             objCampanhaDescontoInfo.Descr_cd = Me.Descr_cd

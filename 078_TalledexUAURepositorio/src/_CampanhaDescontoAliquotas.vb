@@ -788,13 +788,13 @@ Public MustInherit Class _CampanhaDescontoAliquotas
     End Sub
 
     ''' <summary>
-    ''' Builds an info from the current row. When the cursor is at both BOF and EOF, as with an
-    ''' empty set, the info comes back with no values copied.
+    ''' Builds an info from the current row. When the cursor is at BOF or EOF, with no current
+    ''' row, the info comes back with no values copied.
     ''' </summary>
     Public Function GetInfoData() As CampanhaDescontoAliquotasInfo
         Dim info As CampanhaDescontoAliquotasInfo = New CampanhaDescontoAliquotasInfo()
         If ((Me.DefaultView.EOF = false) _
-                    OrElse (Me.DefaultView.BOF = false)) Then
+                    AndAlso (Me.DefaultView.BOF = false)) Then
             info.Num_cda = Me.Num_cda 
             info.NumCd_cda = Me.NumCd_cda 
             info.Tipo_cda = Me.Tipo_cda 

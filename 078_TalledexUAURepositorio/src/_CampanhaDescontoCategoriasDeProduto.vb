@@ -1129,9 +1129,9 @@ Public MustInherit Class _CampanhaDescontoCategoriasDeProduto
 	Public Function GetInfoData() As CampanhaDescontoCategoriasDeProdutoInfo
 		Dim objInfo As New CampanhaDescontoCategoriasDeProdutoInfo()
 
-		' Fields are copied unless the view is at both BOF and EOF, which means it holds no
-		' rows. In that case the info comes back with default values.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Fields are copied unless the view is at BOF or EOF, which means it has no current
+		' row. In that case the info comes back with default values.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 			objInfo.Num_cdc = Me.Num_cdc
 			objInfo.NumCd_cdc = Me.NumCd_cdc

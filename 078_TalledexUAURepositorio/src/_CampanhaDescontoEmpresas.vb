@@ -1023,9 +1023,9 @@ Public MustInherit Class _CampanhaDescontoEmpresas
 	Public Function GetInfoData() As CampanhaDescontoEmpresasInfo
 		Dim objCampanhaDescontoEmpresasInfo As New CampanhaDescontoEmpresasInfo()
 
-		' The fields are skipped only when the view is at both BOF and EOF, as happens with no
-		' rows. In that case the new, unfilled info object is returned.
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' The fields are skipped when the view is at BOF or EOF, as happens with no current
+		' row. In that case the new, unfilled info object is returned.
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objCampanhaDescontoEmpresasInfo.NumCd_cde = Me.NumCd_cde
 			objCampanhaDescontoEmpresasInfo.Empresa_cde = Me.Empresa_cde
 			objCampanhaDescontoEmpresasInfo.DataCad_cde = Me.DataCad_cde

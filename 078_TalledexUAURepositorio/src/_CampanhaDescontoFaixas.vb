@@ -452,9 +452,9 @@ End Sub
 
 Public Function GetInfoData() As CampanhaDescontoFaixasInfo
 	Dim objCampanhaDescontoFaixasInfo As New CampanhaDescontoFaixasInfo
-	' A row is copied unless the view is both at EOF and at BOF. Otherwise the returned info keeps
-	' its default field values.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	' A row is copied unless the view is at EOF or at BOF. Otherwise the returned info keeps its
+	' default field values.
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		objCampanhaDescontoFaixasInfo.Num_cdf = Num_cdf
 		objCampanhaDescontoFaixasInfo.NumCd_cdf = NumCd_cdf
 		objCampanhaDescontoFaixasInfo.Descricao_cdf = Descricao_cdf

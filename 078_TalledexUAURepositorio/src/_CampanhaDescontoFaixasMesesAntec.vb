@@ -1518,12 +1518,12 @@ Public MustInherit Class _CampanhaDescontoFaixasMesesAntec
 #Region "Obtencao de Dados"
 
     ''' <summary>
-    ''' Returns a new Info on each call. An empty recordset (EOF and BOF both true) gives an
-    ''' Info with default values. Any other state copies the seven columns from the current row.
+    ''' Returns a new Info on each call. With no current row (EOF or BOF true) it gives an Info
+    ''' with default values. A current row has its seven columns copied.
     ''' </summary>
     Public Function GetInfoData() As CampanhaDescontoFaixasMesesAntecInfo
         Dim Info As CampanhaDescontoFaixasMesesAntecInfo = New CampanhaDescontoFaixasMesesAntecInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             Info.Num_cdfm = Me.Num_cdfm
             Info.NumCd_cdfm = Me.NumCd_cdfm
             Info.NumCdf_cdfm = Me.NumCdf_cdfm

@@ -900,9 +900,9 @@ Public MustInherit Class _CampanhaDescontoFaixasUsuarios
     Public Function GetInfoData() As CampanhaDescontoFaixasUsuariosInfo
 
         Dim objCampanhaDescontoFaixasUsuariosInfo As New CampanhaDescontoFaixasUsuariosInfo()
-        ' Only a set that is both EOF and BOF, which means empty, gives back an info object
-        ' with unset fields. Any other cursor state copies the current row.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Only a view at EOF or BOF, which has no current row, gives back an info object
+        ' with unset fields. A current row is copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objCampanhaDescontoFaixasUsuariosInfo.NumCd_cdfu = Me.NumCd_cdfu
             objCampanhaDescontoFaixasUsuariosInfo.NumCdf_cdfu = Me.NumCdf_cdfu
             objCampanhaDescontoFaixasUsuariosInfo.Usuario_cdfu = Me.Usuario_cdfu

@@ -1197,9 +1197,9 @@ Public MustInherit Class _CampanhaDescontoObra
 
 		Dim entity As CampanhaDescontoObraInfo = New CampanhaDescontoObraInfo()
 
-		' False only when BOF and EOF are both set, which is an empty recordset; then a fresh Info
+		' False when BOF or EOF is set, that is, when there is no current row; then a fresh Info
 		' with default values is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
 			entity.NumCd_cdo = Me.NumCd_cdo
 			entity.Empresa_cdo = Me.Empresa_cdo

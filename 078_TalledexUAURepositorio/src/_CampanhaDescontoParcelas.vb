@@ -1216,9 +1216,9 @@ Public Function GetInfoData() As CampanhaDescontoParcelasInfo
 
 	Dim objCampanhaDescontoParcelasInfo As CampanhaDescontoParcelasInfo = New CampanhaDescontoParcelasInfo
 
-	' An empty info is returned only when the view is at both EOF and BOF, which is the case
-	' when it holds no rows.
-	If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+	' An empty info is returned when the view is at EOF or BOF, which is the case when it
+	' has no current row.
+	If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 		objCampanhaDescontoParcelasInfo.Num_cdp = Me.Num_cdp
 
 		objCampanhaDescontoParcelasInfo.NumCd_cdp = Me.NumCd_cdp

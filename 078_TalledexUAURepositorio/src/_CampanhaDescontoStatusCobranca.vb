@@ -1168,9 +1168,9 @@ Public MustInherit Class _CampanhaDescontoStatusCobranca
 
 	Function GetInfoData() As CampanhaDescontoStatusCobrancaInfo
 		Dim obj As New CampanhaDescontoStatusCobrancaInfo
-		' Copies the current row only when the view is not both at BOF and EOF. Otherwise a
+		' Copies the current row only when the view is at neither BOF nor EOF. Otherwise a
 		' new object with default values is returned.
-		If (not Me.DefaultView.EOF) OrElse (not Me.DefaultView.BOF) Then
+		If (not Me.DefaultView.EOF) AndAlso (not Me.DefaultView.BOF) Then
 			obj.Num_cds = Me.Num_cds
 			obj.NumCd_cds = Me.NumCd_cds
 			obj.CodigoStc_cds = Me.CodigoStc_cds

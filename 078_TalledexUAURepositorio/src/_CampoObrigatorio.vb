@@ -1424,9 +1424,9 @@ If objCampoObrigatorioInfo.DataAlt_CampoObrig = CDate("#12:00:00 AM#") Then
 
         Public Function GetInfoData() As CampoObrigatorioInfo
     Dim objCampoObrigatorioInfo As New CampoObrigatorioInfo
-	' The copy is skipped only when EOF and BOF are both set, meaning the recordset has no rows.
-	' In that case the returned object holds default values.
-	If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF)    Then 
+	' The copy is skipped when EOF or BOF is set, meaning there is no current row. In that case
+	' the returned object holds default values.
+	If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)    Then 
 		objCampoObrigatorioInfo.Processo_CampoObrig= Me.Processo_CampoObrig
 		objCampoObrigatorioInfo.Tabela_CampoObrig= Me.Tabela_CampoObrig
 		objCampoObrigatorioInfo.Campo_CampoObrig= Me.Campo_CampoObrig

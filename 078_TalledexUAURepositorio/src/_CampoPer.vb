@@ -1309,9 +1309,9 @@ Public MustInherit Class _CampoPer
     ''' </summary>
     Public Function GetInfoData() As CampoPerInfo
         Dim objCampoPerInfo As New CampoPerInfo
-        ' This condition is false only when EOF and BOF are both set. In that case a
-        ' CampoPerInfo with default values is returned, not Nothing.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' This condition is false when EOF or BOF is set. In that case a CampoPerInfo
+        ' with default values is returned, not Nothing.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objCampoPerInfo.Empresa_cper = Me.Empresa_cper
             objCampoPerInfo.NumProd_cper = Me.NumProd_cper

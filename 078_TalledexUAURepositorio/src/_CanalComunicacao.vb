@@ -594,9 +594,9 @@ Public MustInherit Class _CanalComunicacao
     Public Function GetInfoData() As CanalComunicacaoInfo
 
         Dim objCanalComunicacaoInfo As CanalComunicacaoInfo = new CanalComunicacaoInfo()
-        ' On an empty set, where both BOF and EOF are true, nothing is copied and the returned
+        ' With no current row, where BOF or EOF is true, nothing is copied and the returned
         ' object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objCanalComunicacaoInfo.Num_Ccm = Me.Num_Ccm
             objCanalComunicacaoInfo.Descr_Ccm = Me.Descr_Ccm
             objCanalComunicacaoInfo.UsrCad_Ccm = Me.UsrCad_Ccm

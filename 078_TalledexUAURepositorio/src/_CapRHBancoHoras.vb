@@ -1881,9 +1881,8 @@ MustInherit Public Class _CapRHBancoHoras
 	''' <returns></returns>
 	Public Function GetInfoData() As CapRHBancoHorasInfo
 		Dim objCapRHBancoHorasInfo As New CapRHBancoHorasInfo
-		' On an empty recordset, EOF and BOF are both true, so a blank info object is
-		' returned.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' With no current row, EOF or BOF is true, so a blank info object is returned.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objCapRHBancoHorasInfo.NumSeq_CapRhBH = Me.NumSeq_CapRhBH
 			objCapRHBancoHorasInfo.NumCapRh_CapRhBH = Me.NumCapRh_CapRhBH
 			objCapRHBancoHorasInfo.DataFolha_CapRhBH = Me.DataFolha_CapRhBH

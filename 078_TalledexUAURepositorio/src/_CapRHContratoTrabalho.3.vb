@@ -489,7 +489,7 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
 
     ''' <summary>
     ''' Builds an Info from the current row of the view. The result is always a new object and is
-    ''' never Nothing. On an empty view it holds only its defaults.
+    ''' never Nothing. With no current row it holds only its defaults.
     ''' </summary>
     Public Function GetInfoData() As CapRHContratoTrabalhoInfo
 
@@ -497,9 +497,8 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
 
         objCapRHContratoTrabalhoInfo = New CapRHContratoTrabalhoInfo
 
-        ' This is False only when BOF and EOF are both true, which means the recordset has no
-        ' rows.
-        If (DefaultView.EOF And DefaultView.BOF) = False Then
+        ' This is False when BOF or EOF is true, which means there is no current row.
+        If (DefaultView.EOF Or DefaultView.BOF) = False Then
 
             objCapRHContratoTrabalhoInfo.NumCapRH_CapRhCT = NumCapRH_CapRhCT
 

@@ -829,9 +829,9 @@ Public MustInherit Class _CapRHEstagiario
 	Public Function GetInfoData() As CapRHEstagiarioInfo
 		Dim objCapRHEstagiarioInfo As CapRHEstagiarioInfo = New CapRHEstagiarioInfo
 
-		' The check is false only when the view is at both BOF and EOF, which is an empty
-		' view. In that case a new, unfilled info object is returned instead of Nothing.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The check is false when the view is at BOF or EOF, where it has no current row.
+		' In that case a new, unfilled info object is returned instead of Nothing.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objCapRHEstagiarioInfo.Num_CapRhEst = Me.Num_CapRhEst
 			objCapRHEstagiarioInfo.NatEstagio_CapRhEst = Me.NatEstagio_CapRhEst
 			objCapRHEstagiarioInfo.NivEstagio_CapRhEst = Me.NivEstagio_CapRhEst

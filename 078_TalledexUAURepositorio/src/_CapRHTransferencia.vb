@@ -1174,9 +1174,9 @@ Public MustInherit Class _CapRHTransferencia
     Public Function GetInfoData() As CapRHTransferenciaInfo
         Dim objCapRHTransferencia As New CapRHTransferenciaInfo()
 
-        ' The Info stays empty only when the view is at BOF and EOF together, which is the
-        ' case for an empty recordset. Otherwise the current row is read.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' The Info stays empty when the view is at BOF or EOF, which is the case when
+        ' there is no current row. Otherwise the current row is read.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objCapRHTransferencia.NumCapRH_CapRhTra = Me.NumCapRH_CapRhTra
             objCapRHTransferencia.NumSeq_CapRhTra = Me.NumSeq_CapRhTra
             objCapRHTransferencia.EmpOrigem_CapRhTra = Me.EmpOrigem_CapRhTra

@@ -3143,9 +3143,9 @@ Public MustInherit Class _CapRhAcordoContratoTrabalho
 
         Dim objReturn As New CapRhAcordoContratoTrabalhoInfo()
 
-        ' ADO sets EOF and BOF together only when the recordset has no rows. This test is
-        ' false only for an empty set, and then a blank info is returned.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' ADO sets EOF or BOF when there is no current row. This test is false in that
+        ' case, and then a blank info is returned.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
             If (MyBase.IsColumnNull("Anexo_CapRhACT") = True) Then
                 MyBase.SetColumnNull("Anexo_CapRhACT")

@@ -1543,14 +1543,14 @@ Public MustInherit Class _CapRhAlocacao
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. Fields are skipped only when both EOF and BOF
-	''' are set, which means no rows; in that case the returned object keeps its default values.
+	''' Copies the current row into a new info object. Fields are skipped when EOF or BOF is set,
+	''' which means no current row; in that case the returned object keeps its default values.
 	''' </summary>
 	Public Function GetInfoData() As CapRhAlocacaoInfo 
 
 		Dim CapRhAlocacaoInfo As CapRhAlocacaoInfo = New CapRhAlocacaoInfo()
 
-		If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+		If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
 			If MyBase.IsColumnNull(ColumnNames.Anexo_CapRhAloc) Then
 				MyBase.SetColumnNull(ColumnNames.Anexo_CapRhAloc)
 			Else

@@ -621,14 +621,14 @@ Public MustInherit Class _CapRhAlocacaoConfig
     End Sub
 
     ''' <summary>
-    ''' The fields are copied unless the view is at both BOF and EOF, which is the state of an
-    ''' empty set. In that case an unfilled info object is returned. For null Anexo or
+    ''' The fields are copied unless the view is at BOF or EOF, which is the state with no
+    ''' current row. In that case an unfilled info object is returned. For null Anexo or
     ''' DataTermino columns, the matching info fields are left at their defaults.
     ''' </summary>
     Public Function GetInfoData() As CapRhAlocacaoConfigInfo
         Dim objCapRhAlocacaoConfigInfo As CapRhAlocacaoConfigInfo = New CapRhAlocacaoConfigInfo
 
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             If MyBase.IsColumnNull("Anexo_CapRhAlocC") Then
                 Me.SetColumnNull("Anexo_CapRhAlocC")
             Else

@@ -1248,9 +1248,9 @@ Public MustInherit Class _CapRhEmpresa
 
 		Dim objCapRhEmpresa As CapRhEmpresaInfo = New CapRhEmpresaInfo()
 
-		' Fields are copied unless the recordset is at BOF and EOF together, which ADO reports
-		' for an empty recordset. In that case the returned object keeps its defaults.
-		If CType(Me.DefaultView, RecordsetClass).EOF = False OrElse CType(Me.DefaultView, RecordsetClass).BOF = False Then
+		' Fields are copied unless the recordset is at BOF or EOF, which ADO reports when
+		' there is no current row. In that case the returned object keeps its defaults.
+		If CType(Me.DefaultView, RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, RecordsetClass).BOF = False Then
 			objCapRhEmpresa.NumCapRh_CapEmp = Me.NumCapRh_CapEmp
 			objCapRhEmpresa.Empresa_CapEmp = Me.Empresa_CapEmp
 			objCapRhEmpresa.DataFolha_CapEmp = Me.DataFolha_CapEmp

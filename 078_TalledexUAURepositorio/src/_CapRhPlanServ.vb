@@ -778,12 +778,12 @@ Partial Public MustInherit Class _CapRhPlanServ
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the view is at both BOF and EOF, as with an
-    ''' empty recordset, the info keeps its default values.
+    ''' Copies the current row into a new info. When the view is at BOF or EOF, with no current
+    ''' row, the info keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As CapRhPlanServInfo
         Dim objInfo As New CapRhPlanServInfo()
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Num_RhServ = Num_RhServ
             objInfo.MesFolha_RhServ = MesFolha_RhServ
             objInfo.Empresa_RhServ = Empresa_RhServ

@@ -889,14 +889,14 @@ Public MustInherit Class _CapRhPlanServEst
     End Sub
 
     ''' <summary>
-    ''' Fields are copied unless the view is both BOF and EOF, which is the case only when it
-    ''' holds no rows; then an Info with default values is returned.
+    ''' Fields are copied unless the view is at BOF or EOF, which is the case when it has no
+    ''' current row; then an Info with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As CapRhPlanServEstInfo
         Dim objCapRhPlanServEstInfo As CapRhPlanServEstInfo = New CapRhPlanServEstInfo()
 
         'Projeto quando carregado sem se dar um filter da erro.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objCapRhPlanServEstInfo.NumRhServ_RhServEst = Me.NumRhServ_RhServEst
             objCapRhPlanServEstInfo.Empresa_RhServEst = Me.Empresa_RhServEst

@@ -484,8 +484,8 @@ Public MustInherit Class _CapVendaEmpresa
 
 		Dim objCapVendaEmpresaInfo As CapVendaEmpresaInfo = New CapVendaEmpresaInfo
 
-		' When the recordset is both BOF and EOF, the returned object is left blank.
-		If ((Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False)) Then
+		' When the recordset is at BOF or EOF, the returned object is left blank.
+		If ((Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False)) Then
  
 			objCapVendaEmpresaInfo.Empresa_cve = Empresa_cve
  

@@ -339,9 +339,9 @@ Public MustInherit Class _CapacitacaoEnvolvida
 
     Public Function GetInfoData() As CapacitacaoEnvolvidaInfo
         Dim objInfo As New CapacitacaoEnvolvidaInfo()
-        ' An empty Info is returned only when the recordset is both EOF and BOF, which means
-        ' it has no rows.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' An empty Info is returned when the recordset is at EOF or BOF, which means it has
+        ' no current row.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.NumTipCapaci_CapaciEnv = Me.NumTipCapaci_CapaciEnv
             objInfo.CodCargo_CapaciEnv = Me.CodCargo_CapaciEnv
         End If

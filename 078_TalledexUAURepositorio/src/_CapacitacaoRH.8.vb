@@ -124,15 +124,15 @@ Partial Public MustInherit Class _CapacitacaoRH
 #Region "GetInfoData"
 
     ''' <summary>
-    ''' Copies the current row of the loaded set into a new CapacitacaoRHInfo. When the set is
-    ''' empty, the object comes back with every field at its default.
+    ''' Copies the current row of the loaded set into a new CapacitacaoRHInfo. When there is
+    ''' no current row, the object comes back with every field at its default.
     ''' </summary>
     Public Function GetInfoData() As CapacitacaoRHInfo
         Dim objInfo As New CapacitacaoRHInfo
 
-        ' EOF and BOF are both true only when the set has no rows, so in that case no column is
-        ' read. Because And does not short-circuit, both properties are always evaluated.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row, so in that case no column is read.
+        ' Because Or does not short-circuit, both properties are always evaluated.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             ' The key is copied without a null check, so the current row must always have
             ' Num_CapRH set.
             objInfo.Num_CapRH = Num_CapRH
@@ -718,8 +718,8 @@ Partial Public MustInherit Class _CapacitacaoRH
 
         End If
 
-        ' The object is returned whether or not the set had rows, so callers cannot tell an empty
-        ' set from a row of defaults by a Nothing check.
+        ' The object is returned whether or not there was a current row, so callers cannot tell a
+        ' missing row from a row of defaults by a Nothing check.
         Return objInfo
 
     End Function

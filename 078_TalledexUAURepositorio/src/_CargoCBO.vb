@@ -940,7 +940,7 @@ Public MustInherit Class _CargoCBO
 	Public Function GetInfoData() As CargoCBOInfo
 		Dim objInfo As CargoCBOInfo = New CargoCBOInfo 
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Codigo_Cbo = Me.Codigo_Cbo
 			objInfo.Descricao_Cbo = Me.Descricao_Cbo
 			If Me.IsColumnNull("Anexos_Cbo") Then

@@ -1789,9 +1789,9 @@ Public MustInherit Class _Cargos
 		Dim objInfo As New CargosInfo
 
 		With Me
-			' Fields are copied unless the view is both at BOF and at EOF, which is how ADO
-			' reports an empty recordset. On an empty set an empty CargosInfo is returned.
-			If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+			' Fields are copied unless the view is at BOF or at EOF, which is how ADO
+			' reports that there is no current row. Then an empty CargosInfo is returned.
+			If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 				objInfo.Cod_cad = Cod_cad
 
 				' Columns that are null are left unset on the returned object rather than

@@ -535,12 +535,12 @@ Public MustInherit Class _CartaCorrecaoElet
     End Sub
 
     ''' <summary>
-    ''' When the view is at both BOF and EOF, as with no rows, the returned object keeps its default
+    ''' When the view is at BOF or EOF, with no current row, the returned object keeps its default
     ''' values instead of reading fields.
     ''' </summary>
     Public Function GetInfoData() As CartaCorrecaoEletInfo
         Dim objInfoData As CartaCorrecaoEletInfo = New CartaCorrecaoEletInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfoData.Empresa_cce = Me.Empresa_cce
             objInfoData.NumNf_cce = Me.NumNf_cce
             objInfoData.NumSeqCorrecao_cce = Me.NumSeqCorrecao_cce

@@ -1260,9 +1260,9 @@ End Sub
 
 Public Function GetInfoData() As CatAgenteCausaAcidInfo
 	Dim objCatAgenteCausaAcidInfo As New CatAgenteCausaAcidInfo()
-	' This condition is false only when the recordset is both EOF and BOF, which means it is
-	' empty. In that case a blank info object with default field values is returned.
-	If Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).BOF Then
+	' This condition is false when the recordset is at EOF or BOF, which means it has no
+	' current row. In that case a blank info object with default field values is returned.
+	If Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).BOF Then
 		objCatAgenteCausaAcidInfo.NumCapRH_agAcid = Me.NumCapRH_agAcid
 		objCatAgenteCausaAcidInfo.NumCat_agAcid = Me.NumCat_agAcid
 		objCatAgenteCausaAcidInfo.CodAgente_agAcid = Me.CodAgente_agAcid

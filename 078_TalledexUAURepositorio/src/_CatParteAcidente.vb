@@ -1583,9 +1583,9 @@ Public Class TearOffAggregateParameter
 
     Public Function GetInfoData() As CatParteAcidenteInfo
         Dim objCatParteAcidenteInfo As New CatParteAcidenteInfo()
-        ' A set that is both at EOF and BOF is empty. In that case a default Info is returned,
+        ' A set at EOF or BOF has no current row. In that case a default Info is returned,
         ' with Nothing strings, zeros and the default date, rather than an error.
-        If Not (Me.DefaultView.EOF = True AndAlso Me.DefaultView.BOF = True) Then
+        If Not (Me.DefaultView.EOF = True OrElse Me.DefaultView.BOF = True) Then
             objCatParteAcidenteInfo.NumCapRH_pAcid = Me.NumCapRH_pAcid
             objCatParteAcidenteInfo.NumCat_pAcid = Me.NumCat_pAcid
             objCatParteAcidenteInfo.CodParte_pAcid = Me.CodParte_pAcid

@@ -1040,7 +1040,7 @@ Public Overloads Sub AddNew(ByVal objCatTrabalhoInfo As CatTrabalhoInfo)
         ' Copies the current row into a new info object. An info object for a position with no row
         ' keeps only default values.
         Dim novoCatTrabalhoInfo As New CatTrabalhoInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             novoCatTrabalhoInfo.Codigo_Ctrab = Me.Codigo_Ctrab 		
 		        If Me.IsColumnNull(ColumnNames.Descricao_Ctrab) Then
 				        SetColumnNull(ColumnNames.Descricao_Ctrab)

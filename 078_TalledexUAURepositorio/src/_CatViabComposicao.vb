@@ -489,9 +489,9 @@ End Sub
 
 Public Function GetInfoData() As CatViabComposicaoInfo
 	Dim catViabComposicaoInfo As CatViabComposicaoInfo = new CatViabComposicaoInfo()
-	' The fields are only skipped when both EOF and BOF hold, which means no rows. In that case a
+	' The fields are skipped when EOF or BOF holds, which means no current row. In that case a
 	' blank info is returned.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then			
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then			
 		catViabComposicaoInfo.CodCatComp_cvcomp = Me.CodCatComp_cvcomp		
 		catViabComposicaoInfo.CodCatViab_cvcomp = Me.CodCatViab_cvcomp		
 		' A null Porc_cvcomp leaves the info's field unset.

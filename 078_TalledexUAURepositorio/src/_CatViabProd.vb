@@ -926,9 +926,9 @@ Public MustInherit Class _CatViabProd
     Public Function GetInfoData() As CatViabProdInfo
         Dim objInfoData As CatViabProdInfo = New CatViabProdInfo
 
-        ' EOF and BOF are both true only on an empty view. In that case the returned object keeps
-        ' its default values and is never Nothing.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when the view has no current row. In that case the returned object
+        ' keeps its default values and is never Nothing.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
            
 				objInfoData.CodCatViab_cvp = CodCatViab_cvp
 				objInfoData.CatProd_cvp = CatProd_cvp

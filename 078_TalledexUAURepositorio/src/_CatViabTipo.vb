@@ -951,10 +951,9 @@ Public MustInherit Class _CatViabTipo
 
         Dim info As CatViabTipoInfo = New CatViabTipoInfo
 
-        ' This reads the current row unless the recordset is at both BOF and EOF at once,
-        ' which is how ADO reports an empty recordset. When Porc_cvt is null, info.Porc_cvt is
-        ' left unassigned.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' This reads the current row unless the recordset is at BOF or EOF, which is how ADO reports
+        ' that there is no current row. When Porc_cvt is null, info.Porc_cvt is left unassigned.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
             info.CodCatViab_cvt = Me.CodCatViab_cvt
             info.CatTipoMov_cvt = Me.CatTipoMov_cvt

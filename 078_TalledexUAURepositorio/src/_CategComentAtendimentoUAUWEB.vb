@@ -813,9 +813,9 @@ Public MustInherit Class _CategComentAtendimentoUAUWEB
 	Public Function GetInfoData() As CategComentAtendimentoUAUWEBInfo
         Dim objInfo As New CategComentAtendimentoUAUWEBInfo()
 
-		' The condition fails only when both EOF and BOF are set, that is, when the recordset is
-		' empty. In that case the returned object keeps its freshly constructed values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition fails when EOF or BOF is set, that is, when there is no current row. In
+		' that case the returned object keeps its freshly constructed values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                 objInfo.NumCfgAtdWeb_CatAtdWeb = NumCfgAtdWeb_CatAtdWeb
                 objInfo.CodComentario_CatAtdWeb = CodComentario_CatAtdWeb
         End If

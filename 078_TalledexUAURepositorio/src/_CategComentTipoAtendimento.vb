@@ -494,9 +494,9 @@ Public MustInherit Class _CategComentTipoAtendimento
     Public Function GetInfoData() As CategComentTipoAtendimentoInfo
         Dim objCategComentTipoAtendimentoInfo As CategComentTipoAtendimentoInfo = New CategComentTipoAtendimentoInfo()
 
-        ' Fields are read unless EOF and BOF are both true, which means the recordset has no
-        ' rows. In that case the returned info keeps its default values.
-        If (Not (DirectCast(Me.DefaultView, RecordsetClass).EOF AndAlso DirectCast(Me.DefaultView, RecordsetClass).BOF)) Then
+        ' Fields are read unless EOF or BOF is true, which means there is no current row. In
+        ' that case the returned info keeps its default values.
+        If (Not (DirectCast(Me.DefaultView, RecordsetClass).EOF OrElse DirectCast(Me.DefaultView, RecordsetClass).BOF)) Then
             objCategComentTipoAtendimentoInfo.NumCger_ccta = Me.NumCger_ccta
             objCategComentTipoAtendimentoInfo.TipoAtendimento_ccta = Me.TipoAtendimento_ccta
             objCategComentTipoAtendimentoInfo.DataCad_ccta = Me.DataCad_ccta

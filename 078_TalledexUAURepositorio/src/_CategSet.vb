@@ -889,14 +889,14 @@ Public MustInherit Class _CategSet
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is at both BOF and EOF, as with
-    ''' no rows, the object comes back with its defaults. The four nullable columns keep the info
-    ''' object's default when they are null.
+    ''' Copies the current row into a new info object. When the view is at BOF or EOF, with no
+    ''' current row, the object comes back with its defaults. The four nullable columns keep the
+    ''' info object's default when they are null.
     ''' </summary>
     Public Function GetInfoData() As CategSetInfo
         Dim objCategSetInfo As New CategSetInfo
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objCategSetInfo.Num_CatSet = Me.Num_CatSet
             objCategSetInfo.CodCatViab_CatSet = Me.CodCatViab_CatSet

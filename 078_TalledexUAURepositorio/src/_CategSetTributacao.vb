@@ -1938,9 +1938,9 @@ Public MustInherit Class _CategSetTributacao
     Public Function GetInfoData() As CategSetTributacaoInfo
         Dim objCategSetTributacaoInfo As New CategSetTributacaoInfo
 
-        ' This is false only when the cursor is at both BOF and EOF, which is the empty-set case.
-        ' In that case a new Info with no values assigned is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the cursor is at BOF or EOF, where there is no current row. In that
+        ' case a new Info with no values assigned is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objCategSetTributacaoInfo.CodTipoTrib_catImp = Me.CodTipoTrib_catImp
             objCategSetTributacaoInfo.TipoImposto_catImp = Me.TipoImposto_catImp

@@ -515,10 +515,10 @@ Public MustInherit Class _CategoriaEquipamento
 		
 		Dim infoCategoriaEquipamentoInfo As CategoriaEquipamentoInfo = New CategoriaEquipamentoInfo
 		
-		' On an empty recordset both EOF and BOF are true, and an info object with no values set
-		' is returned. A null column leaves the matching info field unset.
+		' With no current row, EOF or BOF is true, and an info object with no values set is
+		' returned. A null column leaves the matching info field unset.
 		If ((Me.DefaultView.EOF = False) _
-						OrElse (Me.DefaultView.BOF = False)) Then
+						AndAlso (Me.DefaultView.BOF = False)) Then
 			infoCategoriaEquipamentoInfo.Codigo_CatEqu = Me.Codigo_CatEqu
 			infoCategoriaEquipamentoInfo.DescCategoria_CatEqu = Me.DescCategoria_CatEqu
 			If Me.IsColumnNull("DataAlt_CatEqu") Then

@@ -1195,9 +1195,9 @@ Public Function GetInfoData() As CategoriaSegmentoInfo
     Dim objCategoriaSegmentoInfo AS CategoriaSegmentoInfo = New CategoriaSegmentoInfo
 
 
-  ' The object is filled unless the view is both BOF and EOF, which ADO reports for an empty set.
-  ' In that case it comes back holding default values.
-  If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+  ' The object is filled unless the view is at BOF or EOF, which ADO reports when there is no
+  ' current row. In that case it comes back holding default values.
+  If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objCategoriaSegmentoInfo.Num_seg = Me.Num_seg    
             objCategoriaSegmentoInfo.Desc_seg = Me.Desc_seg    

@@ -1137,9 +1137,9 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
     Public Function GetInfoData() As CategoriaStatusUnidadePerInfo
         Dim objCategoriaStatusUnidadePerInfo As New CategoriaStatusUnidadePerInfo
-        ' The only case that skips the copy is both EOF and BOF being true, which is an empty
-        ' recordset. An empty recordset gives back an info object with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The only case that skips the copy is EOF or BOF being true, which means there is no
+        ' current row. That case gives back an info object with default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objCategoriaStatusUnidadePerInfo.Num_csup = Num_csup
             objCategoriaStatusUnidadePerInfo.Desc_csup = Desc_csup
             ' A null StatusVendidoUnid_csup is left unset on the info object.

@@ -1523,9 +1523,9 @@ Public Class ColumnNames
     Public Function GetInfoData() As CategoriasDeComentarioInfo
         Dim objCategoriasDeComentarioInfo As CategoriasDeComentarioInfo = New CategoriasDeComentarioInfo()
 
-        ' A blank info object is returned only when the view is both at EOF and at BOF, which is
-        ' the empty case. Otherwise the current row is copied.
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+        ' A blank info object is returned when the view is at EOF or at BOF, where there is no
+        ' current row. Otherwise the current row is copied.
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
             objCategoriasDeComentarioInfo.Codigo_cger = Me.Codigo_cger
             objCategoriasDeComentarioInfo.Desc_cger = Me.Desc_cger
             ' When a nullable column is null in the current row, the matching field of the

@@ -701,9 +701,9 @@ Public MustInherit Class _CategoriasDeComposicao
 		Dim objCategoriasDeComposicaoInfo As New CategoriasDeComposicaoInfo()
 
 
-		' Fields are copied only when the view is not at both EOF and BOF. Otherwise an info
+		' Fields are copied only when the view is at neither EOF nor BOF. Otherwise an info
 		' object with default values is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objCategoriasDeComposicaoInfo.Codigo_cger = Me.Codigo_cger
 			objCategoriasDeComposicaoInfo.Desc_cger = Me.Desc_cger

@@ -792,9 +792,9 @@ Public MustInherit Class _CategoriasDeInsumo
 	
 	Public Function GetInfoData() As CategoriasDeInsumoInfo
 		Dim objCategoriasDeInsumoInfo As New CategoriasDeInsumoInfo()
-		' Fields are copied unless the view is at both BOF and EOF, which is the empty recordset.
-		' In that case a blank info object is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then		
+		' Fields are copied unless the view is at BOF or EOF, where there is no current row. In
+		' that case a blank info object is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then		
 		
 			              
 				   objCategoriasDeInsumoInfo.Codigo_cger = Codigo_cger

@@ -912,14 +912,14 @@ Public MustInherit Class _CategoriasDeMovFin
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. When the view is at both BOF and EOF, as with an
-    ''' empty set, the Info is returned with its defaults.
+    ''' Copies the current row into a new Info. When the view is at BOF or EOF, with no current
+    ''' row, the Info is returned with its defaults.
     ''' </summary>
     Public Function GetInfoData() As CategoriasDeMovFinInfo
 
         Dim Info As New CategoriasDeMovFinInfo()
 
-        If Not MyBase.DefaultView.EOF() OrElse Not MyBase.DefaultView.BOF() Then
+        If Not MyBase.DefaultView.EOF() AndAlso Not MyBase.DefaultView.BOF() Then
             Info.Codigo_cmf = Codigo_cmf
             Info.Desc_cmf = Desc_cmf
             Info.AtInat_cmf = AtInat_cmf

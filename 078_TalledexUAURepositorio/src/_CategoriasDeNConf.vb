@@ -1158,10 +1158,9 @@ Public MustInherit Class _CategoriasDeNConf
 	
 		Dim objCategoriasDeNConfInfo As CategoriasDeNConfInfo = New CategoriasDeNConfInfo
 			
-		' This test fails only when the view is at both BOF and EOF, which means no rows. A
-		' positioned row, or a view that sits past one end but is not empty, fills the Info. An
-		' empty view returns an Info with every field at its default.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This test fails when the view is at BOF or EOF, which means no current row. Only a positioned
+		' row fills the Info; otherwise an Info with every field at its default is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		
 			objCategoriasDeNConfInfo.Codigo_cger = Me.Codigo_cger
 			

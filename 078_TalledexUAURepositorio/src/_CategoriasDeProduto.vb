@@ -1014,13 +1014,10 @@ Public MustInherit Class _CategoriasDeProduto
 
         Dim objCategoriasDeProdutoInfo As New CategoriasDeProdutoInfo()
 
-        ' An empty recordset, at both EOF and BOF, yields a fresh object with no fields set.
-        If DefaultView.EOF Then
-
-            If DefaultView.BOF Then
-                Return objCategoriasDeProdutoInfo
-            End If
-
+        ' With no current row, at EOF or BOF as on an empty recordset, a fresh object with no
+        ' fields set is returned.
+        If DefaultView.EOF OrElse DefaultView.BOF Then
+            Return objCategoriasDeProdutoInfo
         End If
 	
 		objCategoriasDeProdutoInfo.Codigo_cger = Codigo_cger

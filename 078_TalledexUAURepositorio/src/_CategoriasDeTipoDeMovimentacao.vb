@@ -502,9 +502,9 @@ Public MustInherit Class _CategoriasDeTipoDeMovimentacao
 
         With InfoData
 
-            ' The fields are read unless the view is at both BOF and EOF, which is an empty
-            ' recordset. In that case an Info with default values is returned.
-            If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+            ' The fields are read unless the view is at BOF or EOF, where there is no
+            ' current row. In that case an Info with default values is returned.
+            If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 	            .Codigo_cger = Me.Codigo_cger
 	            .Desc_cger = Me.Desc_cger
 

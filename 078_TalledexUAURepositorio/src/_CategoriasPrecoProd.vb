@@ -1158,9 +1158,9 @@ Public MustInherit Class _CategoriasPrecoProd
 
     Public Function GetInfoData() As CategoriasPrecoProdInfo
         Dim objInfo As New CategoriasPrecoProdInfo()
-        ' Fields are copied unless the recordset is at both BOF and EOF, which in ADO marks an
-        ' empty recordset. In that case an info object with default values is returned.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' Fields are copied unless the recordset is at BOF or EOF, which in ADO marks a position
+        ' with no current row. In that case an info object with default values is returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.NumProd_cpp = Me.NumProd_cpp
             objInfo.Codigo_cpp = Me.Codigo_cpp
             objInfo.Data_cpp = Me.Data_cpp

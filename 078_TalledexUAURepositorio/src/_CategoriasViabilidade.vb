@@ -2096,14 +2096,14 @@ Public MustInherit Class _CategoriasViabilidade
     End Sub
 
     ''' <summary>
-    ''' An empty set (EOF and BOF both true) returns a new info object with nothing copied.
-    ''' Otherwise the current row is read.
+    ''' With no current row (EOF or BOF true) a new info object with nothing copied is
+    ''' returned. Otherwise the current row is read.
     ''' </summary>
     Public Function GetInfoData() As CategoriasViabilidadeInfo
 
         Dim objCategoriasViabilidadeInfo As New CategoriasViabilidadeInfo
 
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
 
             objCategoriasViabilidadeInfo.CodCatViab_cviab = Me.CodCatViab_cviab

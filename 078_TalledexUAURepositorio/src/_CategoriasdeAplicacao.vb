@@ -937,9 +937,9 @@ Public MustInherit Class _CategoriasdeAplicacao
 		Dim objInfoData As CategoriasdeAplicacaoInfo = New CategoriasdeAplicacaoInfo()
 
 
-		' EOF and BOF are both true only when the view has no rows. In that case the returned info
+		' EOF or BOF is true when the view has no current row. In that case the returned info
 		' object keeps its default values.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objInfoData.CodCategAplic_capl = Me.CodCategAplic_capl
 			objInfoData.Descr_capl = Me.Descr_capl
 			If MyBase.IsColumnNull("Anexos_capl") Then

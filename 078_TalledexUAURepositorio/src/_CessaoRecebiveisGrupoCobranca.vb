@@ -1403,9 +1403,9 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobranca
     End Sub
     Public Function GetInfoData() As CessaoRecebiveisGrupoCobrancaInfo
         Dim res As CessaoRecebiveisGrupoCobrancaInfo = New CessaoRecebiveisGrupoCobrancaInfo()
-    ' The block is skipped only when EOF and BOF are both set, which is the empty recordset.
-    ' In that case a new info object with default values is returned.
-    If Me.DefaultView.EOF = false OrElse Me.DefaultView.BOF = false Then
+    ' The block is skipped when EOF or BOF is set, which means there is no current row. In
+    ' that case a new info object with default values is returned.
+    If Me.DefaultView.EOF = false AndAlso Me.DefaultView.BOF = false Then
         res.Id_crgc = Id_crgc
         res.Descricao_crgc = Descricao_crgc
         res.Comprador_crgc = Comprador_crgc

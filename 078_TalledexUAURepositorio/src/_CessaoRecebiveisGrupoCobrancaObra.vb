@@ -880,12 +880,12 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobrancaObra
     REM nesse caso CessaoRecebiveisGrupoCobrancaObraInfo
     Public Function GetInfoData() As CessaoRecebiveisGrupoCobrancaObraInfo
 
-        ' When the view is both at BOF and at EOF (no rows), no field is copied, and the new
-        ' info object is returned with its default values.
+        ' When the view is at BOF or at EOF (no current row), no field is copied, and the
+        ' new info object is returned with its default values.
         Dim objCessaoRecebiveisGrupoCobrancaObraDatabase As CessaoRecebiveisGrupoCobrancaObraInfo = New CessaoRecebiveisGrupoCobrancaObraInfo
 
         REM se o DefaultView não for vazio
-        If ((Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF)) Then
+        If ((Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)) Then
             REM Inicio de Declaracoes de Campos - TIPO D
             objCessaoRecebiveisGrupoCobrancaObraDatabase.Id_crgco = Me.Id_crgco
             REM Fim de Declaracoes de Campos - TIPO D

@@ -1204,10 +1204,10 @@ Public MustInherit Class _CheqEmissao
 		' A new CheqEmissaoInfo is built on every call.
 		Dim objCheqEmissaoInfo As New CheqEmissaoInfo()
 
-		' The condition is false only when EOF and BOF are both true, which is how ADO reports
-		' an empty recordset. Only then is an empty CheqEmissaoInfo returned; in every other
-		' state the current fields are read.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition is false when EOF or BOF is true, which is how ADO reports that there
+		' is no current row. Only then is an empty CheqEmissaoInfo returned; when a row is
+		' current its fields are read.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objCheqEmissaoInfo.Empresa_chq = Empresa_chq 'Metodo Generico
 			objCheqEmissaoInfo.NumBank_Chq = NumBank_Chq 'Metodo Generico
 			objCheqEmissaoInfo.Num_Chq = Num_Chq 'Metodo Generico

@@ -1231,9 +1231,8 @@ Public MustInherit Class _CidadeDePara
 
         Dim objCidadeDeParaInfo As CidadeDeParaInfo = New CidadeDeParaInfo()
 
-        ' An empty recordset, where EOF and BOF are both set, returns a new info with no values
-        ' copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row, where EOF or BOF is set, a new info with no values copied is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objCidadeDeParaInfo.NumCid_Ciddp = NumCid_Ciddp
             objCidadeDeParaInfo.CodigoExterno_Ciddp = CodigoExterno_Ciddp

@@ -1957,15 +1957,15 @@ End Function
         End Sub
 
          ''' <summary>
-         ''' Copies the current row into a new CidadesInfo. The test is false only when the cursor
-         ''' is at both BOF and EOF, which is the case for an empty recordset. Then an info object
+         ''' Copies the current row into a new CidadesInfo. The test is false when the cursor is
+         ''' at BOF or EOF, which is the case when there is no current row. Then an info object
          ''' with no values set is returned rather than Nothing.
          ''' </summary>
          Public Function GetInfoData() As CidadesInfo
             
                 Dim entity As CidadesInfo = New CidadesInfo()
 
-                If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+                If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 					entity.Num_cid = Num_cid 
 
 			' A null column is left unset on the returned object. SetColumnNull here acts on this

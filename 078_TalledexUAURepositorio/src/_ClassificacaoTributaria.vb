@@ -1954,9 +1954,9 @@ Public MustInherit Class _ClassificacaoTributaria
 
 		Dim info As ClassificacaoTributariaInfo = New ClassificacaoTributariaInfo()
 
-		' The fields are copied unless EOF and BOF are both true, which is the case for an empty
-		' set. In that case the returned info keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied unless EOF or BOF is true, which is the case when there is no
+		' current row. In that case the returned info keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
         	info.[Num_ct] = Me.[Num_ct]
         	info.[NumST_ct] = Me.[NumST_ct]
         	info.[Codigo_ct] = Me.[Codigo_ct]

@@ -612,9 +612,9 @@ Public MustInherit Class _CntDesembolso
     ''' <returns>Retorna um objeto estruturado com os dados da tabela CntDesembolso. </returns>
     Public Function GetInfoData() As CntDesembolsoInfo
         Dim objCntDesembolsoInfo As New CntDesembolsoInfo()
-        ' EOF and BOF together mean the view has no rows. In that case an empty info object is
+        ' EOF or BOF means the view has no current row. In that case an empty info object is
         ' returned with no fields set.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objCntDesembolsoInfo.Empresa_cd = Me.Empresa_cd
             objCntDesembolsoInfo.Obra_cd = Me.Obra_cd
             objCntDesembolsoInfo.Mes_cd = Me.Mes_cd

@@ -989,9 +989,9 @@ Public MustInherit Class _CobrancaCarteira
 	Public Function GetInfoData() As CobrancaCarteiraInfo
 		Dim objCobrancaCarteiraInfo As CobrancaCarteiraInfo = New CobrancaCarteiraInfo()
 
-		' An empty recordset has both BOF and EOF true, and in that case the returned info keeps
-		' its default values. Otherwise the current row's fields are copied.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' With no current row, BOF or EOF is true, and in that case the returned info keeps its
+		' default values. Otherwise the current row's fields are copied.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objCobrancaCarteiraInfo.Banco_cbc = Me.Banco_cbc
 			objCobrancaCarteiraInfo.TipoCobranca_cbc = Me.TipoCobranca_cbc
 			objCobrancaCarteiraInfo.Carteira_cbc = Me.Carteira_cbc

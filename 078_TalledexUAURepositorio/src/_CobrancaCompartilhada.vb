@@ -1973,14 +1973,13 @@ Public MustInherit Class _CobrancaCompartilhada
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. With an empty record set, where both EOF
-    ''' and BOF are true, it returns an info object with no fields set instead of failing.
+    ''' Copies the current row into a new info object. With no current row, where EOF or BOF is
+    ''' true, it returns an info object with no fields set instead of failing.
     ''' </summary>
     Public Function GetInfoData() As CobrancaCompartilhadaInfo
         Dim objCobrancaCompartilhadaInfo As New CobrancaCompartilhadaInfo
-        ' The test fails only when EOF and BOF are both true, which is the empty record set. A
-        ' cursor past the last row of a non-empty set still enters this block.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when EOF or BOF is true, that is, when there is no current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objCobrancaCompartilhadaInfo.Num_ccp = Me.Num_ccp
             ' A NULL column is not copied, so the info keeps its own initial value for that
             ' field.

@@ -1006,9 +1006,9 @@ Public MustInherit Class _CobrancaPadrao
 	Public Function GetInfoData() As CobrancaPadraoInfo
 		Dim objCobrancaPadraoInfo as CobrancaPadraoInfo = New CobrancaPadraoInfo()
     
-		' Fields are copied unless the view is at both BOF and EOF, which is the empty-set
-		' case; then the returned object keeps its defaults.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' Fields are copied unless the view is at BOF or EOF, where there is no current
+		' row; then the returned object keeps its defaults.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objCobrancaPadraoInfo.Banco_cbp = Me.Banco_cbp
 			objCobrancaPadraoInfo.TipoCobranca_cbp = Me.TipoCobranca_cbp
 			objCobrancaPadraoInfo.DescrPadrao_cbp = Me.DescrPadrao_cbp

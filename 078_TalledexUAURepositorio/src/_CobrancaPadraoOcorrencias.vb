@@ -983,12 +983,12 @@ Private fields As MyFields = New MyFields()
     End Sub
 
     ''' <summary>
-    ''' When the view is at both BOF and EOF, for example with no rows loaded, an info object
-    ''' with default field values is returned.
+    ''' When the view is at BOF or EOF, for example with no rows loaded, an info object with
+    ''' default field values is returned.
     ''' </summary>
     Public Function GetInfoData() As CobrancaPadraoOcorrenciasInfo
         Dim objCobrancaPadraoOcorrenciasInfo As New CobrancaPadraoOcorrenciasInfo
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objCobrancaPadraoOcorrenciasInfo.Banco_cpo = Me.Banco_cpo
             objCobrancaPadraoOcorrenciasInfo.TipoCobranca_cpo = Me.TipoCobranca_cpo

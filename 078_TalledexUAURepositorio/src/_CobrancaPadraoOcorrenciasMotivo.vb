@@ -538,10 +538,9 @@ Public MustInherit Class _CobrancaPadraoOcorrenciasMotivo
 		
 		Dim dataInfo As New CobrancaPadraoOcorrenciasMotivoInfo()
 		
-		' Fields are copied unless the view is at both BOF and EOF, which is the empty case; then
-		' an info holding default values is returned. A null Descricao_cpom leaves
-		' dataInfo.Descricao_cpom unset.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless the view is at BOF or EOF, where there is no current row; then an info
+		' holding default values is returned. A null Descricao_cpom leaves dataInfo.Descricao_cpom unset.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			dataInfo.Banco_cpom = Banco_cpom
 			dataInfo.TipoCobranca_cpom = TipoCobranca_cpom
 			dataInfo.CodigoOcorrencia_cpom = CodigoOcorrencia_cpom

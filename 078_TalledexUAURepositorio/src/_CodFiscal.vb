@@ -664,10 +664,9 @@ Public MustInherit Class _CodFiscal
     Public Function GetInfoData() As CodFiscalInfo
 
         Dim objInfo As CodFiscalInfo = New CodFiscalInfo()
-        ' Fields are copied unless the view is at both BOF and EOF, which in ADO marks an
-        ' empty recordset. For an empty set the new objInfo is returned with its initial
-        ' values.
-        If Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF Then
+        ' Fields are copied unless the view is at BOF or EOF, which in ADO marks a position
+        ' with no current row. Then the new objInfo is returned with its initial values.
+        If Not Me.DefaultView.EOF And Not Me.DefaultView.BOF Then
 
             objInfo.CodFisc_cf = Me.CodFisc_cf
             objInfo.Natureza_cf = Me.Natureza_cf

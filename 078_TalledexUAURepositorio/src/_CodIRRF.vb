@@ -836,9 +836,8 @@ Public MustInherit Class _CodIRRF
 	Public Function GetInfoData() As CodIRRFInfo
 		Dim dados As New CodIRRFInfo()
 		
-		' Fields are left unset only when the view is at both BOF and EOF, as with an empty
-		' recordset.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are left unset when the view is at BOF or EOF, where there is no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			dados.Cod_IRRF = Me.Cod_IRRF
 			dados.Descricao_IRRF = Me.Descricao_IRRF
 		End If

@@ -3356,9 +3356,9 @@ Public MustInherit Class _CodigoImposto
     ''' objeto CodigoImpostoInfo</returns>
     Public Function GetInfoData() As CodigoImpostoInfo
         Dim objCodigoImpostoInfo As CodigoImpostoInfo = New CodigoImpostoInfo()
-        ' EOF and BOF are both true only for an empty set. In that case the info comes back with
+        ' EOF or BOF is true when there is no current row. In that case the info comes back with
         ' every property at its default.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 			objCodigoImpostoInfo.NumImp_Cimp = Me.NumImp_Cimp
 			objCodigoImpostoInfo.CodImposto_Cimp = Me.CodImposto_Cimp

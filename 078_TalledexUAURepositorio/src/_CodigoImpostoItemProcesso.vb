@@ -1035,14 +1035,14 @@ Public MustInherit Class _CodigoImpostoItemProcesso
     End Sub
 
     ''' <summary>
-    ''' Returns an Info with default field values when the view is both BOF and EOF, which is
-    ''' the case with no rows. In every other case it copies the current row.
+    ''' Returns an Info with default field values when the view is at BOF or EOF, which is
+    ''' the case with no current row. When a row is current it copies that row.
     ''' </summary>
     Public Function GetInfoData() As CodigoImpostoItemProcessoInfo
 
         Dim objCodigoImpostoItemProcessoInfo As CodigoImpostoItemProcessoInfo = New CodigoImpostoItemProcessoInfo
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objCodigoImpostoItemProcessoInfo.NumCimp_cimpi = NumCimp_cimpi
             objCodigoImpostoItemProcessoInfo.CodIns_cimpi = CodIns_cimpi

@@ -14,16 +14,13 @@ Partial Public MustInherit Class _CodigoServicoFiscal
     ''' </summary>
     Public Function GetInfoData() As CodigoServicoFiscalInfo
 
-        ' Created before the row test, so an empty recordset yields an object that holds only
-        ' its defaults.
+        ' Created before the row test, so with no current row the object holds only its defaults.
         Dim data As New CodigoServicoFiscalInfo
 
-        ' The block is skipped only when EOF and BOF are both true, which ADO reports for a
-        ' recordset with no rows. The test looks at the recordset as a whole, not at the
-        ' cursor position, so with rows present it passes even when the cursor sits at EOF.
-        ' DefaultView is cast to UAUADODB.RecordsetClass for this test; CType throws
-        ' InvalidCastException if it holds another type.
-        If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' The block is skipped when EOF or BOF is true, which ADO reports when there is no
+        ' current row. DefaultView is cast to UAUADODB.RecordsetClass for this test; CType
+        ' throws InvalidCastException if it holds another type.
+        If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
 
             ' The fields from here through AtInat_csf are read straight through the typed
             ' properties without an IsColumnNull check, unlike the guarded blocks below. A

@@ -825,9 +825,9 @@ Public MustInherit Class _CodigoServicoFiscalContribuinte
 
 	Public Function GetInfoData() As CodigoServicoFiscalContribuinteInfo
 		Dim objInfo As CodigoServicoFiscalContribuinteInfo = New CodigoServicoFiscalContribuinteInfo()
-		' The condition is false only when the recordset is at both BOF and EOF, which means it is
-		' empty. In that case an info with default field values is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition is false when the recordset is at BOF or EOF, which means it has no
+		' current row. In that case an info with default field values is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Num_csfc = Me.Num_csfc
 			objInfo.NumCsf_csfc = Me.NumCsf_csfc
 			objInfo.PorcBaseCalculoISS_csfc = Me.PorcBaseCalculoISS_csfc

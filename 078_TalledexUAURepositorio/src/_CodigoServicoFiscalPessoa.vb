@@ -3525,13 +3525,13 @@ Public MustInherit Class _CodigoServicoFiscalPessoa
 #Region "GetInfoData Método"
 
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty set, where BOF and EOF are
-    ''' both true, no field is copied and a blank info is returned, never Nothing.
+    ''' Copies the current row into a new info object. With no current row, where BOF or EOF
+    ''' is true, no field is copied and a blank info is returned, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As CodigoServicoFiscalPessoaInfo
         Dim objCodigoServicoFiscalPessoaInfo As New CodigoServicoFiscalPessoaInfo()
 
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objCodigoServicoFiscalPessoaInfo.NumCsf_csfp = Me.NumCsf_csfp
             objCodigoServicoFiscalPessoaInfo.CodPes_csfp = Me.CodPes_csfp

@@ -791,9 +791,9 @@ Public MustInherit Class _CombEquipamento
 
         Dim objCombEquipamentoInfo As CombEquipamentoInfo = New CombEquipamentoInfo
 
-        ' If the recordset is empty, so that both BOF and EOF are true, the returned info keeps
-        ' its default values.
-        If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then
+        ' If there is no current row, so that BOF or EOF is true, the returned info keeps its
+        ' default values.
+        If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
 
 			objCombEquipamentoInfo.CodTComb_Cequ = Me.CodTComb_Cequ
 			objCombEquipamentoInfo.NumPatEqu_Cequ = Me.NumPatEqu_Cequ

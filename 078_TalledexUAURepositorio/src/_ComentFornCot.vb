@@ -1025,15 +1025,15 @@ Public MustInherit Class _ComentFornCot
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty set, where EOF and BOF are
-    ''' both true, the object is returned with its default values.
+    ''' Copies the current row into a new info object. With no current row, where EOF or BOF
+    ''' is true, the object is returned with its default values.
     ''' </summary>
     Public Function GetInfoData() As ComentFornCotInfo
         Dim objComentFornCot As ComentFornCotInfo = New ComentFornCotInfo()
 
-        ' The cursor must be on a row before this is called. This test excludes only the empty
-        ' set.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' The cursor must be on a row before this is called. This test excludes any position
+        ' with no current row.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
             objComentFornCot.Empresa_cfc = Me.Empresa_cfc
             objComentFornCot.NumCot_cfc = Me.NumCot_cfc

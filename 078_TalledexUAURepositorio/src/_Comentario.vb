@@ -752,9 +752,9 @@ Public Sub Item(ByVal Index As Integer)
 
 		Dim objComentarioInfo As New ComentarioInfo
 
-		' This is false only when the cursor is at both BOF and EOF, which is an empty recordset.
-		' In that case a ComentarioInfo with no values set is returned.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		' This is false when the cursor is at BOF or EOF, where there is no current row. In that
+		' case a ComentarioInfo with no values set is returned.
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objComentarioInfo.NumDoc_Com = Me.NumDoc_Com
 			objComentarioInfo.User_Com = Me.User_Com
 			objComentarioInfo.DataHora_Com = Me.DataHora_Com

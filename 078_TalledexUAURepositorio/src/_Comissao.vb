@@ -1429,13 +1429,13 @@ Public MustInherit Class _Comissao
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new ComissaoInfo. A blank info is returned only when the
-	''' recordset is at BOF and EOF both, i.e. empty. For the nullable columns a NULL leaves the
-	''' info's field at its default.
+	''' Copies the current row into a new ComissaoInfo. A blank info is returned when the
+	''' recordset is at BOF or EOF, i.e. has no current row. For the nullable columns a NULL
+	''' leaves the info's field at its default.
 	''' </summary>
 	Public Function GetInfoData() As ComissaoInfo
 		Dim info As ComissaoInfo = New ComissaoInfo()
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			info.Descr_com = Me.Descr_com
 			info.Padrao_com = Me.Padrao_com
 			info.DataCad_com = Me.DataCad_com

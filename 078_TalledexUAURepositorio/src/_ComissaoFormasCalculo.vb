@@ -1454,9 +1454,9 @@ Private _joins As JoinsProxy = Nothing
         Dim objComissaoFormasCalculo As ComissaoFormasCalculoInfo
         objComissaoFormasCalculo = New ComissaoFormasCalculoInfo()
     
-        ' The info is filled unless the view is at both BOF and EOF, which is the empty-recordset
-        ' case. In that case the returned object keeps its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The info is filled unless the view is at BOF or EOF, where there is no current row. In
+        ' that case the returned object keeps its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             
             objComissaoFormasCalculo.Num_cfc = Me.Num_cfc

@@ -155,9 +155,9 @@ Partial Public Class _ComissaoObra
     Public Function GetInfoData() As ComissaoObraInfo
         Dim objComissaoObraInfo As New ComissaoObraInfo()
 
-        ' BOF and EOF together mean the recordset has no rows, and the returned object then
+        ' BOF or EOF means the recordset has no current row, and the returned object then
         ' keeps its default values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objComissaoObraInfo.Empresa_cob = Me.Empresa_cob
             objComissaoObraInfo.Obra_cob = Me.Obra_cob

@@ -2018,9 +2018,9 @@ Public MustInherit Class _ComissaoParcelamento : Inherits Talledex.UAU.DAL.SqlCl
         
         Dim objComissaoParcelamentoInfo As New ComissaoParcelamentoInfo
 
-        ' EOF and BOF are both true only for an empty recordset. In that case the info is returned
-        ' with no fields set.
-        If DefaultView.EOF = False Or DefaultView.BOF = False Then
+        ' EOF or BOF is true when there is no current row. In that case the info is returned with
+        ' no fields set.
+        If DefaultView.EOF = False And DefaultView.BOF = False Then
         objComissaoParcelamentoInfo.CodCargo_cop= Me.CodCargo_cop
         objComissaoParcelamentoInfo.CodHrq_cop= Me.CodHrq_cop
         objComissaoParcelamentoInfo.NumParcel_cop= Me.NumParcel_cop

@@ -1458,7 +1458,7 @@ Public MustInherit Class _ComissaoParcelasCalculo
     Public Function GetInfoData() As ComissaoParcelasCalculoInfo
 
         Dim objComissaoParcelasCalculoInfo As new ComissaoParcelasCalculoInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
            
             objComissaoParcelasCalculoInfo.NumCfc_cpc  = NumCfc_cpc
             objComissaoParcelasCalculoInfo.Num_cpc  = Num_cpc

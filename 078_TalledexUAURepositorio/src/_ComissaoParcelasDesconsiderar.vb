@@ -604,9 +604,9 @@ Public MustInherit Class _ComissaoParcelasDesconsiderar
 
         Dim objComissaoParcelasDesconsiderar As New ComissaoParcelasDesconsiderarInfo
 
-        ' This condition is false only when the view is at BOF and EOF at the same time, as
-        ' with an empty set. In that case an info holding only default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This condition is false when the view is at BOF or EOF, where there is no current
+        ' row. In that case an info holding only default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objComissaoParcelasDesconsiderar.Num_cpd = Num_cpd
             objComissaoParcelasDesconsiderar.NumCfc_cpd = NumCfc_cpd
             objComissaoParcelasDesconsiderar.TipoPar_cpd = TipoPar_cpd

@@ -1024,9 +1024,9 @@ Public MustInherit Class _ComissaoProduto
     Public Function GetInfoData() As ComissaoProdutoInfo
         'Esta funçao retorna um Info class populado com dados do reconjunto de registro
         Dim objComissaoProdutoInfo As New ComissaoProdutoInfo
-        ' Values are copied unless the view is at both BOF and EOF, which is the empty case. When
+        ' Values are copied unless the view is at BOF or EOF, where there is no current row. When
         ' nothing is copied, the caller gets an info object holding only default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objComissaoProdutoInfo.NumCom_cpr = Me.NumCom_cpr
             objComissaoProdutoInfo.NumProd_cpr = Me.NumProd_cpr
             objComissaoProdutoInfo.DataCad_cpr = Me.DataCad_cpr

@@ -729,12 +729,12 @@ Public MustInherit Class _ComissaoUnidadePer
 	End Sub
 
 	''' <summary>
-	''' When the view is empty, with EOF and BOF both set, a new info with default values is
-	''' returned rather than Nothing.
+	''' When the view has no current row, with EOF or BOF set, a new info with default
+	''' values is returned rather than Nothing.
 	''' </summary>
 	Public  Function GetInfoData() As ComissaoUnidadePerInfo
 			Dim objComissaoUnidadePerInfo As New ComissaoUnidadePerInfo()
-			Dim EOF_BOF As Boolean = Me.DefaultView.EOF AndAlso Me.DefaultView.BOF
+			Dim EOF_BOF As Boolean = Me.DefaultView.EOF OrElse Me.DefaultView.BOF
 
 			If Not EOF_BOF Then
 			

@@ -909,12 +909,12 @@ Public MustInherit Class _CompIns
 	End Sub
 	#End Region	 
 	''' <summary>
-	''' Copies the current row into a new CompInsInfo. Only an empty view, with BOF and EOF both
-	''' set, returns an info with nothing copied.
+	''' Copies the current row into a new CompInsInfo. Only a view with no current row, with BOF
+	''' or EOF set, returns an info with nothing copied.
 	''' </summary>
 	Public Function GetInfoData() As CompInsInfo
 		Dim objCompInsInfo As New CompInsInfo()
-		If (Not DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+		If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
 			objCompInsInfo.Empresa_cins = Me.Empresa_cins
 			objCompInsInfo.Obra_cins = Me.Obra_cins
 			objCompInsInfo.Item_cins = Me.Item_cins

@@ -1783,13 +1783,13 @@ Public MustInherit Class _CompInsGeral
    	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. When the set is empty, the object comes back
-	''' with all fields at their defaults.
+	''' Copies the current row into a new info object. When there is no current row, the object
+	''' comes back with all fields at their defaults.
 	''' </summary>
 	Public Function GetInfoData() As CompInsGeralInfo
 		Dim objCompInsGeral As New CompInsGeralInfo
-		' Skipped only when EOF and BOF are both true, which is the empty-set case.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Skipped when EOF or BOF is true, that is, when there is no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objCompInsGeral.Comp_cins = Me.Comp_cins
 			objCompInsGeral.Ins_cins = Me.Ins_cins
 			' For a null column, the info field is left at its default. The SetColumnNull call

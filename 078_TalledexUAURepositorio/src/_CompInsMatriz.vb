@@ -1160,12 +1160,12 @@ End Class
    End Sub
 
    ''' <summary>
-   ''' Always returns a fresh info. When the recordset is empty, with both BOF and EOF set, every
-   ''' property keeps its default.
+   ''' Always returns a fresh info. When the recordset has no current row, with BOF or EOF set,
+   ''' every property keeps its default.
    ''' </summary>
    Public Function GetInfoData() As CompInsMatrizInfo
        Dim objCompInsMatrizInfo As CompInsMatrizInfo = New CompInsMatrizInfo()
-       If Not ((DefaultView.EOF = True) AndAlso (DefaultView.BOF = True)) Then
+       If Not ((DefaultView.EOF = True) OrElse (DefaultView.BOF = True)) Then
            objCompInsMatrizInfo.Empresa_CinsM = Me.Empresa_CinsM
            objCompInsMatrizInfo.Obra_CinsM = Me.Obra_CinsM
            objCompInsMatrizInfo.Item_CInsM = Me.Item_CInsM

@@ -2567,10 +2567,10 @@ Public MustInherit Class _Composicoes
 
         Dim objComposicoesInfo As ComposicoesInfo = New ComposicoesInfo()
 
-        ' This block is skipped only when EOF and BOF are both set, as on an empty set. The object
+        ' This block is skipped when EOF or BOF is set, where there is no current row. The object
         ' then comes back with Cod_comp still Nothing, which ValidaDados would reject if it were
         ' passed to Insert or Alter.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objComposicoesInfo.Cod_comp = Me.Cod_comp
             ' A null column is marked null again on the entity and left unassigned on the transfer

@@ -1502,9 +1502,9 @@ End Property
         'ESTE OBJETO DE DADOS SERA ENVIADO PARA CAMADA DE NEGOCIO
         Dim objComposicoesSGQInfo As New ComposicoesSGQInfo()
 
-        ' EOF and BOF together mean there are no rows. In that case an empty info object is
+        ' EOF or BOF means there is no current row. In that case an empty info object is
         ' returned with nothing copied.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             'CARREGA OS DADOS DO OBJETO DE ACESSO A DADOS PARA O OBJETO DE DADOS
             'CASO O CAMPO SENDO DA COR DA PK NAO MUDAR ESSA LINHA

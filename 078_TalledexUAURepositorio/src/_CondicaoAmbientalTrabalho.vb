@@ -729,9 +729,9 @@ Public MustInherit Class _CondicaoAmbientalTrabalho
 	Public Function GetInfoData() As CondicaoAmbientalTrabalhoInfo
 	    Dim objCondicaoAmbientalTrabalhoInfo As CondicaoAmbientalTrabalhoInfo = New CondicaoAmbientalTrabalhoInfo()
 
-	    ' Fields are copied unless the view is both BOF and EOF at once, which ADO reports for
-	    ' an empty recordset. In that case the returned info object holds only default values.
-	    If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+	    ' Fields are copied unless the view is at BOF or EOF, which ADO reports when there is
+	    ' no current row. In that case the returned info object holds only default values.
+	    If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 	        objCondicaoAmbientalTrabalhoInfo.Num_cAmbTrab = Me.Num_cAmbTrab
 	        objCondicaoAmbientalTrabalhoInfo.NumGExp_cAmbTrab = Me.NumGExp_cAmbTrab
 	        objCondicaoAmbientalTrabalhoInfo.NumCapRH_cAmbTrab = Me.NumCapRH_cAmbTrab

@@ -2180,14 +2180,14 @@ Public MustInherit Class _ConfigAprovacaoGrupoDeEmpresa
 	
 	#Region "Método GetInfoData"
 	''' <summary>
-	''' Copies the current row into a new info. When the loaded set is empty, EOF and BOF are both
-	''' true, and the info comes back without any field assigned.
+	''' Copies the current row into a new info. When there is no current row, EOF or BOF is true,
+	''' and the info comes back without any field assigned.
 	''' </summary>
 	Public Function GetInfoData() As ConfigAprovacaoGrupoDeEmpresaInfo
 	
 		Dim objConfigAprovacaoGrupoDeEmpresaInfo as New ConfigAprovacaoGrupoDeEmpresaInfo
 	
-			If ((DefaultView.EOF = False) OrElse (DefaultView.BOF = False)) Then
+			If ((DefaultView.EOF = False) AndAlso (DefaultView.BOF = False)) Then
 			objConfigAprovacaoGrupoDeEmpresaInfo.CodGrpEmp_caep = Me.CodGrpEmp_caep
 			' A NULL column leaves the matching info field unassigned, so info reports it as not
 			' set.

@@ -708,9 +708,9 @@ Public MustInherit Class _ConfigAprovacaoGruposDeObra
 
 	Public Function GetInfoData() As ConfigAprovacaoGruposDeObraInfo
 		GetInfoData = New ConfigAprovacaoGruposDeObraInfo
-		' An empty Info is returned only when the view is at both EOF and BOF, which means no
-		' rows. Otherwise the current row's values are copied.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' An empty Info is returned when the view is at EOF or BOF, which means no current
+		' row. Otherwise the current row's values are copied.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			GetInfoData.[CodGrpObra_caeo] = Me.[CodGrpObra_caeo]
 

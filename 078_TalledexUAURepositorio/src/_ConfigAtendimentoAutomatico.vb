@@ -1109,9 +1109,9 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 
 		Dim objConfigAtendimentoAutomaticoInfo As ConfigAtendimentoAutomaticoInfo
 		objConfigAtendimentoAutomaticoInfo = New ConfigAtendimentoAutomaticoInfo()
-		' When the view is empty (both EOF and BOF), a new Info object with default values is
-		' returned instead of reading the fields.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then Return objConfigAtendimentoAutomaticoInfo	
+		' When the view has no current row (EOF or BOF), a new Info object with default
+		' values is returned instead of reading the fields.
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then Return objConfigAtendimentoAutomaticoInfo	
 		objConfigAtendimentoAutomaticoInfo.NumAcao_caa = Me.[NumAcao_caa]
 		objConfigAtendimentoAutomaticoInfo.CodigoCger_caa = Me.[CodigoCger_caa]
 		objConfigAtendimentoAutomaticoInfo.NumCcm_caa = Me.[NumCcm_caa]

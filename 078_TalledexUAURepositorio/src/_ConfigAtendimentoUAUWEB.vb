@@ -1537,9 +1537,9 @@ Public MustInherit Class _ConfigAtendimentoUAUWEB
 
             Dim _InfoData as ConfigAtendimentoUAUWEBInfo = New ConfigAtendimentoUAUWEBInfo()
 	
-			' An info with default values comes back only when DefaultView is at both BOF and EOF,
-			' as it is for an empty view.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' An info with default values comes back when DefaultView is at BOF or EOF, as it is
+			' when there is no current row.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				_InfoData.Num_CfgAtdWeb =  Me.Num_CfgAtdWeb
 				_InfoData.AtInat_CfgAtdWeb =  Me.AtInat_CfgAtdWeb
 				            ' A NULL column is left at the info's default value instead of being

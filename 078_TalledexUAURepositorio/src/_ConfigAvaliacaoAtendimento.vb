@@ -1166,10 +1166,9 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 	Public Function GetInfoData() As ConfigAvaliacaoAtendimentoInfo
 		Dim objConfigAvaliacaoAtendimentoInfo As New ConfigAvaliacaoAtendimentoInfo()
 
-		' EOF and BOF are both true only on an empty recordset. In that case the returned info
-		' keeps its default values, so callers cannot tell an empty result from a row of
-		' defaults.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' EOF or BOF is true when there is no current row. In that case the returned info
+		' keeps its default values, so callers cannot tell that result from a row of defaults.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objConfigAvaliacaoAtendimentoInfo.[Num_caa] = Me.[Num_caa]
 			objConfigAvaliacaoAtendimentoInfo.[UsrAlt_caa] = Me.[UsrAlt_caa]
 			objConfigAvaliacaoAtendimentoInfo.[Mensagem_caa] = Me.[Mensagem_caa]

@@ -176,14 +176,14 @@ Partial Public MustInherit Class _ConfigCadObrigatorio
    End Sub
 
    ''' <summary>
-   ''' Copies the current row into a new info. When the recordset is at both BOF and EOF, as with
-   ''' no rows, the info comes back holding default values.
+   ''' Copies the current row into a new info. When the recordset is at BOF or EOF, with no
+   ''' current row, the info comes back holding default values.
    ''' </summary>
    Public Function GetInfoData() As ConfigCadObrigatorioInfo
 
       Dim objConfigCadObrigatorioInfo As New ConfigCadObrigatorioInfo
 
-      If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+      If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
          objConfigCadObrigatorioInfo.Processo_Obrig = Me.Processo_Obrig
          objConfigCadObrigatorioInfo.Tabela_Obrig = Me.Tabela_Obrig

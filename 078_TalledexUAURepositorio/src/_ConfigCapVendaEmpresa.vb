@@ -1205,9 +1205,9 @@ Inherits SqlClientEntity
 
             objConfigCapVendaEmpresaInfo = New ConfigCapVendaEmpresaInfo()
 
-            ' EOF and BOF together mean an empty set. In that case an info with default values is
-            ' returned instead of reading a column and failing.
-            If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+            ' EOF or BOF means there is no current row. In that case an info with default values
+            ' is returned instead of reading a column and failing.
+            If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
                 
         		objConfigCapVendaEmpresaInfo.Empresa_ccve = Me.Empresa_ccve
         		objConfigCapVendaEmpresaInfo.Num_ccve = Me.Num_ccve

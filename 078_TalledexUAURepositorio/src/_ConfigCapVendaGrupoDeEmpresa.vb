@@ -536,11 +536,11 @@ Sub Delete(objConfigCapVendaGrupoDeEmpresaInfo As Talledex.UAU.Repositorio.Confi
 End Sub
 
 ''' <summary>
-''' On an empty recordset, where EOF and BOF are both true, a blank info object is returned.
+''' With no current row, where EOF or BOF is true, a blank info object is returned.
 ''' </summary>
 Public Function GetInfoData() As ConfigCapVendaGrupoDeEmpresaInfo
 	Dim objConfigCapVendaGrupoDeEmpresaInfo As New ConfigCapVendaGrupoDeEmpresaInfo()
-	If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF then
+	If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF then
 		objConfigCapVendaGrupoDeEmpresaInfo.NumConfig_ccvge =Me.NumConfig_ccvge
 		objConfigCapVendaGrupoDeEmpresaInfo.CodGrpEmp_ccvge = Me.CodGrpEmp_ccvge
 		objConfigCapVendaGrupoDeEmpresaInfo.ConfiguracaoCap_ccvge = Me.ConfiguracaoCap_ccvge

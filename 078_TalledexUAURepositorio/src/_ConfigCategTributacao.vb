@@ -1313,9 +1313,9 @@ Public MustInherit Class _ConfigCategTributacao
 
 	Public Function GetInfoData() As ConfigCategTributacaoInfo
 		Dim objConfigCategTributacaoInfo As New ConfigCategTributacaoInfo
-		' The fields are copied unless the recordset is both BOF and EOF, which means it is empty.
-		' In that case the returned Info keeps its default values.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The fields are copied unless the recordset is at BOF or EOF, which means it has no
+		' current row. In that case the returned Info keeps its default values.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objConfigCategTributacaoInfo.CodTipoTrib_cctrib = Me.CodTipoTrib_cctrib
 			objConfigCategTributacaoInfo.TipoImposto_cctrib = Me.TipoImposto_cctrib
 			objConfigCategTributacaoInfo.AliqImposto_cctrib = Me.AliqImposto_cctrib

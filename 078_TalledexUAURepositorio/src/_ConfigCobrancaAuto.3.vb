@@ -596,12 +596,12 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
 
 #Region "Get de Dados"
     ''' <summary>
-    ''' Copies the current row into a new info object. When the row set is empty (both BOF and
+    ''' Copies the current row into a new info object. When there is no current row (BOF or
     ''' EOF), it returns an info object with no fields copied.
     ''' </summary>
     Public Function GetInfoData() As ConfigCobrancaAutoInfo
         Dim objConfigCobrancaAutoInfo As New ConfigCobrancaAutoInfo()
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objConfigCobrancaAutoInfo.Num_cca = Me.Num_cca
             objConfigCobrancaAutoInfo.Descr_cca = Me.Descr_cca
             objConfigCobrancaAutoInfo.GerarParcelasDeVendas_cca = Me.GerarParcelasDeVendas_cca

@@ -1060,9 +1060,9 @@ End class
 		Dim objConfigCobrancaAutoStatusCobInfo As ConfigCobrancaAutoStatusCobInfo
 		objConfigCobrancaAutoStatusCobInfo = New ConfigCobrancaAutoStatusCobInfo()
 
-		' When the recordset is empty (BOF and EOF both true), the returned object keeps its
+		' When there is no current row (BOF or EOF true), the returned object keeps its
 		' default values and no field is read.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF ) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF ) Then
 
 
 			objConfigCobrancaAutoStatusCobInfo.NumCca_ccasc = (NumCca_ccasc)

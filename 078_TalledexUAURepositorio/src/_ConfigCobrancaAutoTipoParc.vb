@@ -942,9 +942,9 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParc
     ''' <returns type="ConfigCobrancaAutoTipoParcInfo"> Um objeto da Classe ConfigCobrancaAutoTipoParcInfo.</returns>
     Public Function GetInfoData() As ConfigCobrancaAutoTipoParcInfo
         Dim objInfo As ConfigCobrancaAutoTipoParcInfo = New ConfigCobrancaAutoTipoParcInfo()
-        ' A recordset that is both at BOF and at EOF has no rows. The returned object then
-        ' keeps its default values instead of failing on a field read.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' A recordset at BOF or at EOF has no current row. The returned object then keeps
+        ' its default values instead of failing on a field read.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
             objInfo.NumCca_ccatp = Me.NumCca_ccatp
             objInfo.TipoParGerar_ccatp = Me.TipoParGerar_ccatp

@@ -537,13 +537,13 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParcGrupo
 	End Sub
 
 	''' <summary>
-	''' EOF and BOF both true means there is no current row. In that case the returned object
-	''' keeps its default values instead of throwing.
+	''' EOF or BOF true means there is no current row. In that case the returned object keeps
+	''' its default values instead of throwing.
 	''' </summary>
 	Public Function GetInfoData() As ConfigCobrancaAutoTipoParcGrupoInfo
 		Dim objConfigCobrancaAutoTipoParcGrupoInfo As New ConfigCobrancaAutoTipoParcGrupoInfo
 
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			objConfigCobrancaAutoTipoParcGrupoInfo.NumCca_ccatpg = Me.NumCca_ccatpg
 			objConfigCobrancaAutoTipoParcGrupoInfo.TipoParGerar_ccatpg = Me.TipoParGerar_ccatpg
 			objConfigCobrancaAutoTipoParcGrupoInfo.TipoParAgrupar_ccatpg = Me.TipoParAgrupar_ccatpg

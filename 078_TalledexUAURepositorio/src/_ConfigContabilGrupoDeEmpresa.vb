@@ -932,14 +932,13 @@ Public MustInherit Class _ConfigContabilGrupoDeEmpresa
 		End Sub
 
 		''' <summary>
-		''' Copies the current row into a new Info. EOF and BOF both true is the empty-rowset case;
-		''' the new Info is then returned unfilled instead of reading fields with no row behind
-		''' them.
+		''' Copies the current row into a new Info. EOF or BOF true means there is no current row;
+		''' the new Info is then returned unfilled instead of reading fields with no row behind them.
 		''' </summary>
 		Public Function GetInfoData() As ConfigContabilGrupoDeEmpresaInfo
 			Dim objConfigContabilGrupoDeEmpresaInfo As ConfigContabilGrupoDeEmpresaInfo = New ConfigContabilGrupoDeEmpresaInfo()
 
-			If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+			If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 				' //-Aplicação: Início Projeção que preenchimento com os valores da entidade.
 				objConfigContabilGrupoDeEmpresaInfo.CodGrpEmp_ccep = Me.CodGrpEmp_ccep
 				objConfigContabilGrupoDeEmpresaInfo.ContabilizarPrincipalJurosPrice_ccep = Me.ContabilizarPrincipalJurosPrice_ccep

@@ -537,9 +537,9 @@ Public MustInherit Class _ConfigDatasIdxManutenVendaAuto
 
     Public Function GetInfoData() As ConfigDatasIdxManutenVendaAutoInfo
         Dim info As New ConfigDatasIdxManutenVendaAutoInfo
-        ' This is false only when the view is both BOF and EOF, meaning it holds no rows. In
+        ' This is false when the view is at BOF or EOF, meaning it has no current row. In
         ' that case an Info with all default values is returned.
-        If (Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF) Then
+        If (Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF) Then
             info.Num_cdmv = Me.Num_cdmv
             info.NumMva_cdmv = Me.NumMva_cdmv
             info.CodIdx_cdmv = Me.CodIdx_cdmv

@@ -241,9 +241,9 @@ Partial Public Class _ConfigEmpresas
         Public Function GetInfoData() As ConfigEmpresasInfo
             Dim em As New ConfigEmpresasInfo()
 
-            ' False only when EOF and BOF both hold, meaning no rows are loaded; then an empty
+            ' False when EOF or BOF holds, meaning no row is current; then an empty
             ' ConfigEmpresasInfo is returned.
-            If (Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)) Then
+            If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
 
                 em.CodEmp_cfg = Me.CodEmp_cfg
 

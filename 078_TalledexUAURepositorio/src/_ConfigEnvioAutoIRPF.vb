@@ -570,10 +570,9 @@ Public MustInherit Class _ConfigEnvioAutoIRPF
 
 		Dim objInfo As ConfigEnvioAutoIRPFInfo = New ConfigEnvioAutoIRPFInfo()
 
-		' EOF and BOF are true together only when the recordset has no rows. In that case the
-		' returned object keeps its defaults, with Num_ceai at 0 and the strings at Nothing,
-		' instead of throwing.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' EOF or BOF is true when the recordset has no current row. In that case the returned object
+		' keeps its defaults, with Num_ceai at 0 and the strings at Nothing, instead of throwing.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objInfo.Num_ceai = Me.Num_ceai
 			objInfo.UsrCad_ceai = Me.UsrCad_ceai
 			objInfo.DataCad_ceai = Me.DataCad_ceai

@@ -190,8 +190,8 @@ Partial Public Class _ConfigEnvioAutoIRPFObra
 
         Dim objConfigEnvioAutoIRPFObraInfo As New ConfigEnvioAutoIRPFObraInfo
 
-        ' A recordset with no rows (both BOF and EOF) returns a new Info with no fields set.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' With no current row (BOF or EOF) a new Info with no fields set is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objConfigEnvioAutoIRPFObraInfo.Obra_ceaio = Obra_ceaio
             objConfigEnvioAutoIRPFObraInfo.Empresa_ceaio = Empresa_ceaio

@@ -748,8 +748,8 @@ Public MustInherit Class _ConfigFinanceiroGrupoDeEmpresa
 		Dim objInfo As ConfigFinanceiroGrupoDeEmpresaInfo = New ConfigFinanceiroGrupoDeEmpresaInfo
 
 		' An info object is always returned. Its fields keep their defaults when the recordset is
-		' at both BOF and EOF, as with an empty set.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' at BOF or EOF, with no current row.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 
 			objInfo.CodGrpEmp_cfge = Me.CodGrpEmp_cfge
 			objInfo.CasasDecimaisPreco_cfge = Me.CasasDecimaisPreco_cfge

@@ -3526,9 +3526,9 @@ Public MustInherit Class _ConfigFiscalGrupoDeEmpresa
     Public Function GetInfoData() As ConfigFiscalGrupoDeEmpresaInfo
     Dim objConfigFiscalGrupoDeEmpresaInfo As New ConfigFiscalGrupoDeEmpresaInfo
 
-            ' EOF and BOF together mean the view has no current row. In that case the info object
-            ' is returned with its starting values.
-            If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) then
+            ' EOF or BOF means the view has no current row. In that case the info object is
+            ' returned with its starting values.
+            If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) then
                 ' The key, the three flags, RegimeTributario, Provisionamento and
                 ' CalculoICMSDesonerado are copied without a null check.
                 objConfigFiscalGrupoDeEmpresaInfo.CodGrpEmp_cfge =  Me.CodGrpEmp_cfge

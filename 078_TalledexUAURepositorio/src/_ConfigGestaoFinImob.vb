@@ -1780,12 +1780,12 @@ Public MustInherit Class _ConfigGestaoFinImob
     #End Region
     #Region "GetInfoData"
     ''' <summary>
-    ''' Copies the current row into a new info. The block is skipped only when BOF and EOF both
-    ''' hold, which is an empty set, and then the returned info has nothing set.
+    ''' Copies the current row into a new info. The block is skipped when BOF or EOF holds,
+    ''' with no current row, and then the returned info has nothing set.
     ''' </summary>
     Public Function GetInfoData() As ConfigGestaoFinImobInfo
         Dim objInfo As New ConfigGestaoFinImobInfo
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objInfo.Empresa_cgfi = Me.Empresa_cgfi
             objInfo.Obra_cgfi = Me.Obra_cgfi
             objInfo.ModeloVenda_cgfi = Me.ModeloVenda_cgfi

@@ -1091,9 +1091,9 @@ Public MustInherit Class _ConfigGestaoFinImobCCorrente
     '''<returns>dados</returns>
     Public Function GetInfoData() As ConfigGestaoFinImobCCorrenteInfo
         Dim objConfigGestaoFinImobCCorrenteInfoAux As New ConfigGestaoFinImobCCorrenteInfo()
-        ' Values are copied unless the view is at both BOF and EOF, which is an empty view. In
-        ' that case the new Info is returned as constructed, with no values copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Values are copied unless the view is at BOF or EOF, where there is no current row.
+        ' In that case the new Info is returned as constructed, with no values copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objConfigGestaoFinImobCCorrenteInfoAux.Empresa_cgcc = Me.Empresa_cgcc
 
             objConfigGestaoFinImobCCorrenteInfoAux.Obra_cgcc = Me.Obra_cgcc

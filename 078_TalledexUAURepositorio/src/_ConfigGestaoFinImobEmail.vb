@@ -557,9 +557,9 @@ Public MustInherit Class _ConfigGestaoFinImobEmail
 
     Public Function GetInfoData() As ConfigGestaoFinImobEmailInfo
         Dim objConfigGestaoFinImobEmailInfo As New ConfigGestaoFinImobEmailInfo
-        ' On an empty set both EOF and BOF are true. In that case a new info object with default
+        ' With no current row, EOF or BOF is true. In that case a new info object with default
         ' field values is returned and no field is read.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objConfigGestaoFinImobEmailInfo.Num_cgfie = Me.Num_cgfie
             objConfigGestaoFinImobEmailInfo.Empresa_cgfie = Me.Empresa_cgfie
             objConfigGestaoFinImobEmailInfo.Obra_cgfie = Me.Obra_cgfie

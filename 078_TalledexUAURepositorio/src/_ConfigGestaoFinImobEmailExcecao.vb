@@ -586,10 +586,10 @@ Public MustInherit Class _ConfigGestaoFinImobEmailExcecao
 
         Dim objConfigGestaoFinImobEmailExcecaoInfo As ConfigGestaoFinImobEmailExcecaoInfo = New ConfigGestaoFinImobEmailExcecaoInfo
 
-        ' The condition is false only when both EOF and BOF are true, which is the empty view.
-        ' In that case the info comes back with its defaults: 0 for the numbers and Nothing
-        ' for Obra_cgfiee.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' The condition is false when EOF or BOF is true, that is, when there is no current
+        ' row. In that case the info comes back with its defaults: 0 for the numbers and
+        ' Nothing for Obra_cgfiee.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
 
             objConfigGestaoFinImobEmailExcecaoInfo.Num_cgfiee = Num_cgfiee
             objConfigGestaoFinImobEmailExcecaoInfo.NumConfig_cgfiee = NumConfig_cgfiee

@@ -538,9 +538,9 @@ Public Function GetInfoData() As ConfigGestaoFinImobParcelasPosFinInfo
 
   Dim objConfigGestaoFinImobParcelasPosFinInfo as ConfigGestaoFinImobParcelasPosFinInfo = new ConfigGestaoFinImobParcelasPosFinInfo()
 
-  ' An empty recordset has both BOF and EOF true. In that case the fields stay at their
+  ' With no current row, BOF or EOF is true. In that case the fields stay at their
   ' defaults: 0 for the numbers and Nothing for the strings.
-  if not DefaultView.EOF OrElse not DefaultView.BOF then
+  if not DefaultView.EOF AndAlso not DefaultView.BOF then
          
       objConfigGestaoFinImobParcelasPosFinInfo.Empresa_cgpos = Me.Empresa_cgpos
 

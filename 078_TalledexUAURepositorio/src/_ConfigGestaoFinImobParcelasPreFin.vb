@@ -550,9 +550,9 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasPreFin
 
 	Public Function GetInfoData() As ConfigGestaoFinImobParcelasPreFinInfo
 		Dim objConfigGestaoFinImobParcelasPreFinInfo As New ConfigGestaoFinImobParcelasPreFinInfo
-		' An empty view is at both BOF and EOF, so the returned object keeps its default
-		' values and no field is read.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' A view with no current row is at BOF or EOF, so the returned object keeps its
+		' default values and no field is read.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objConfigGestaoFinImobParcelasPreFinInfo.Empresa_cgpre = Empresa_cgpre
 			objConfigGestaoFinImobParcelasPreFinInfo.Obra_cgpre = Obra_cgpre
 			objConfigGestaoFinImobParcelasPreFinInfo.TipoPar_cgpre = TipoPar_cgpre

@@ -443,9 +443,9 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasRecebidas
     Public Function GetInfoData() As ConfigGestaoFinImobParcelasRecebidasInfo
         Dim objInfo As New ConfigGestaoFinImobParcelasRecebidasInfo()
 
-        ' This is false only when BOF and EOF are both true, i.e. the set is empty. In that
-        ' case the returned object keeps its default values instead of reading fields.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when BOF or EOF is true, i.e. there is no current row. In that case
+        ' the returned object keeps its default values instead of reading fields.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Empresa_cgpr = Me.Empresa_cgpr
             objInfo.Obra_cgpr = Me.Obra_cgpr
             objInfo.Tipo_cgpr = Me.Tipo_cgpr

@@ -709,9 +709,9 @@ Public MustInherit Class _ConfigIntegracoes
 
         Dim objConfigIntegracoesInfo As ConfigIntegracoesInfo = New ConfigIntegracoesInfo()
                  
-        ' The condition is false only when the view is at both BOF and EOF, which is the case
-        ' for an empty set. In that case an info object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when the view is at BOF or EOF, which is the case when there
+        ' is no current row. In that case an info object with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
         
             objConfigIntegracoesInfo.Num_ci = Me.Num_ci
                      

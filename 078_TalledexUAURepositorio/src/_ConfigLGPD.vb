@@ -522,9 +522,9 @@ Public MustInherit Class _ConfigLGPD
        Public Function GetInfoData() As ConfigLGPDInfo
 		Dim objConfigLGPDInfo As New ConfigLGPDInfo()
 
-		' The fields are copied unless the cursor is at both BOF and EOF, which is the case
-		' for an empty set. In that case a blank ConfigLGPDInfo is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The fields are copied unless the cursor is at BOF or EOF, where there is no
+		' current row. In that case a blank ConfigLGPDInfo is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 			objConfigLGPDInfo.Tabela_clgpd = Me.Tabela_clgpd
 			objConfigLGPDInfo.Campo_clgpd = Me.Campo_clgpd

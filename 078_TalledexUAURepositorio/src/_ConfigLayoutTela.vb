@@ -1076,9 +1076,9 @@ Public MustInherit Class _ConfigLayoutTela
 
         Dim objConfigLayoutTelaInfo As ConfigLayoutTelaInfo = New ConfigLayoutTelaInfo()
 
-        ' This is false only when the recordset is both at BOF and EOF, that is, when it is empty.
+        ' This is false when the recordset is at BOF or EOF, that is, when it has no current row.
         ' In that case a blank info is returned.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             objConfigLayoutTelaInfo.Num_CfgLt = Num_CfgLt
             objConfigLayoutTelaInfo.CodTela_CfgLt = CodTela_CfgLt

@@ -1539,7 +1539,7 @@ Public MustInherit Class _ConfigManutenVendaAuto
     Public Function GetInfoData() As ConfigManutenVendaAutoInfo
         Dim objConfigManutenVendaAutoInfo As ConfigManutenVendaAutoInfo = New ConfigManutenVendaAutoInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objConfigManutenVendaAutoInfo.Num_mva = Me.Num_mva
             If Me.IsColumnNull(ColumnNames.DataManutencao_mva) Then

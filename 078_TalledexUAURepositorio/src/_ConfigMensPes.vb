@@ -704,9 +704,9 @@ Public MustInherit Class _ConfigMensPes
 
         Dim myInfo as ConfigMensPesInfo = new ConfigMensPesInfo()
 
-        ' Only an empty recordset (BOF and EOF both true) skips the copy and returns an info with
-        ' default values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) then
+        ' Only a recordset with no current row (BOF or EOF true) skips the copy and returns an
+        ' info with default values.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) then
 
 			myInfo.NumTexto_cmp = Me.NumTexto_cmp
 			myInfo.FisJur_cmp = Me.FisJur_cmp

@@ -1322,12 +1322,12 @@ Public MustInherit Class _ConfigMensProd
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. An empty recordset, where EOF and BOF are both
-    ''' true, skips every read. The returned info then holds default values, never Nothing.
+    ''' Copies the current row into a new info. With no current row, where EOF or BOF is true,
+    ''' every read is skipped. The returned info then holds default values, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As ConfigMensProdInfo
         Dim objConfigMensProdInfo As ConfigMensProdInfo = New ConfigMensProdInfo()
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objConfigMensProdInfo.Empresa_cmp = Me.Empresa_cmp
             objConfigMensProdInfo.NumTexto_cmp = Me.NumTexto_cmp
             objConfigMensProdInfo.NumProd_cmp = Me.NumProd_cmp

@@ -2151,9 +2151,8 @@ Public MustInherit Class _ConfigNovoPlanoIdxManutenVendaAuto
 	''' </summary>
 	Public Function GetInfoData() As ConfigNovoPlanoIdxManutenVendaAutoInfo
 		Dim objConfigNovoPlanoIdxManutenVendaAutoInfo As New ConfigNovoPlanoIdxManutenVendaAutoInfo()
-		' On an empty set both EOF and BOF are true, and the returned info holds only
-		' defaults.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' With no current row, EOF or BOF is true, and the returned info holds only defaults.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.Num_nvpi = Me.Num_nvpi
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.NumMva_nvpi = Me.NumMva_nvpi
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.CodIdx_nvpi = Me.CodIdx_nvpi

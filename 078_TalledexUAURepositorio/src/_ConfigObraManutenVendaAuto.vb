@@ -1107,11 +1107,11 @@ End Class
        End Sub
 
 	''' <summary>
-	''' When the recordset is at both BOF and EOF, an info with default values is returned.
+	''' When the recordset is at BOF or EOF, an info with default values is returned.
 	''' </summary>
 	Public Function GetInfoData() As ConfigObraManutenVendaAutoInfo
 		Dim info As ConfigObraManutenVendaAutoInfo = New ConfigObraManutenVendaAutoInfo
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			info.Num_comv = Num_comv
 			info.NumMva_comv = NumMva_comv
 			info.Empresa_comv = Empresa_comv

@@ -994,7 +994,7 @@ Public MustInherit Class _ConfigObrasGrupoDeEmpresa
 
 		Dim info as New ConfigObrasGrupoDeEmpresaInfo
 		
-		if Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		if Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 	
 			info.CodGrpEmp_coge = CodGrpEmp_coge
 	        

@@ -922,15 +922,15 @@ Public MustInherit Class _ConfigPadraoEmail
     
     
     ''' <summary>
-    ''' Copies the current row into a new record. With no rows at all (EOF and BOF together), a
-    ''' blank record is returned. Null optional columns are not copied, so those members keep
-    ''' the defaults of a new ConfigPadraoEmailInfo.
+    ''' Copies the current row into a new record. With no current row (EOF or BOF), a blank
+    ''' record is returned. Null optional columns are not copied, so those members keep the
+    ''' defaults of a new ConfigPadraoEmailInfo.
     ''' </summary>
     Public Function GetInfoData() As ConfigPadraoEmailInfo
         Dim objConfigPadraoEmailInfo As New ConfigPadraoEmailInfo
-        ' EOF alone does not return here. EOF and BOF together is the empty-set test. The
-        ' caller must position the cursor on a row first.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        ' EOF or BOF returns here, as there is no current row. The caller must position
+        ' the cursor on a row first.
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objConfigPadraoEmailInfo
         End If
         

@@ -1092,9 +1092,9 @@ Public MustInherit Class _ConfigPadroesUsuario
 			
 			Dim objConfigPadroesUsuarioInfo As ConfigPadroesUsuarioInfo = new ConfigPadroesUsuarioInfo()
 			
-				' This is skipped only when BOF and EOF are both set, which means an empty
-				' recordset. The info is then returned with its default values.
-				If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF)  Then
+				' This is skipped when BOF or EOF is set, which means there is no current
+				' row. The info is then returned with its default values.
+				If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF)  Then
 					
 					objConfigPadroesUsuarioInfo.Id_cfg = Me.Id_cfg
 					objConfigPadroesUsuarioInfo.LoginUsr_cfg = Me.LoginUsr_cfg

@@ -1343,9 +1343,9 @@ Public MustInherit Class _ConfigParcelasVendaAuto
 	
 	Public Function GetInfoData() As ConfigParcelasVendaAutoInfo
 		Dim objConfigParcelasVendaAutoInfo As ConfigParcelasVendaAutoInfo = New ConfigParcelasVendaAutoInfo()
-		' EOF and BOF both true means the recordset is empty. In that case an info object with
+		' EOF or BOF true means there is no current row. In that case an info object with
 		' default values is returned instead of reading a missing row.
-		If (Not (Me.DefaultView.EOF and Me.DefaultView.BOF)) Then
+		If (Not (Me.DefaultView.EOF or Me.DefaultView.BOF)) Then
 
 			objConfigParcelasVendaAutoInfo.Num_cpva = Me.Num_cpva
 

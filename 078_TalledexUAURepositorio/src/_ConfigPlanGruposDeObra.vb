@@ -733,10 +733,9 @@ Public MustInherit Class _ConfigPlanGruposDeObra
 		Public Function GetInfoData() As ConfigPlanGruposDeObraInfo
 			Dim objInfo As New ConfigPlanGruposDeObraInfo
 
-			' Fields are copied unless the view is at both BOF and EOF, which ADO reports for an
-			' empty recordset. In that case the Info is returned as constructed, with its key left
-			' as Nothing.
-			If Not DirectCast(Me.DefaultView, RecordsetClass).EOF OrElse Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
+			' Fields are copied unless the view is at BOF or EOF, which ADO reports when there is no
+			' current row. In that case the Info is returned as constructed, with its key left as Nothing.
+			If Not DirectCast(Me.DefaultView, RecordsetClass).EOF AndAlso Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
 				objInfo.CodGrpObra_cvgo = CodGrpObra_cvgo
 				objInfo.TipoPlanejamentoVerba_cvgo = TipoPlanejamentoVerba_cvgo
 				objInfo.TipoPlanejamentoFisico_cvgo = TipoPlanejamentoFisico_cvgo

@@ -623,9 +623,9 @@ Public MustInherit Class _ConfigPrimeiroJurosManutenVendaAuto
         Dim config As New ConfigPrimeiroJurosManutenVendaAutoInfo
 
 
-        ' The block is skipped only when BOF and EOF are both set, as in an empty recordset. In
-        ' that case the returned object keeps its default values.
-        If CType(MyBase.DefaultView, RecordsetClass).EOF = False OrElse CType(MyBase.DefaultView, RecordsetClass).BOF = False Then
+        ' The block is skipped when BOF or EOF is set, where there is no current row. In that
+        ' case the returned object keeps its default values.
+        If CType(MyBase.DefaultView, RecordsetClass).EOF = False AndAlso CType(MyBase.DefaultView, RecordsetClass).BOF = False Then
 			config.Num_cjmv = me.Num_cjmv
 			config.NumMva_cjmv = me.NumMva_cjmv
 			config.Empresa_cjmv = me.Empresa_cjmv

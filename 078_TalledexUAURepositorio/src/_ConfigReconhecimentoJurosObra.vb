@@ -1927,9 +1927,9 @@ End Sub
 
 		Dim objConfigReconhecimentoJurosObraInfo As New ConfigReconhecimentoJurosObraInfo
 
-		' EOF and BOF both true means the view has no rows. In that case a fresh info object with
-		' default values is returned rather than an error.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		' EOF or BOF true means the view has no current row. In that case a fresh info object
+		' with default values is returned rather than an error.
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			objConfigReconhecimentoJurosObraInfo.EmpresaOrigem_crjo = EmpresaOrigem_crjo
 			objConfigReconhecimentoJurosObraInfo.NumBanco_crjo = NumBanco_crjo
 			objConfigReconhecimentoJurosObraInfo.Conta_crjo = Conta_crjo

@@ -1150,9 +1150,9 @@ Dim objFilho as New ConfigSGQGrupoDeEmpresa
         
         Dim reg As ConfigSGQGrupoDeEmpresaInfo = new ConfigSGQGrupoDeEmpresaInfo()
 
-        ' Values are read unless the view is at both EOF and BOF, which is the case for an
-        ' empty recordset. Otherwise an empty info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Values are read unless the view is at EOF or BOF, where there is no current row.
+        ' Otherwise an empty info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             reg.CodGrpEmp_csep = CodGrpEmp_csep
                     
             ' When the column is null, the info object's field is left at its default instead

@@ -403,9 +403,9 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
 
         Dim MyInfoData As New ConfigSPEDPisCofinsInfo()
 
-        ' An empty recordset (BOF and EOF both true) returns an info with default values rather
+        ' With no current row (BOF or EOF true) an info with default values is returned rather
         ' than throwing on field access.
-        If DefaultView.EOF AndAlso DefaultView.BOF Then Return MyInfoData
+        If DefaultView.EOF OrElse DefaultView.BOF Then Return MyInfoData
         MyInfoData.Num_cspc = Num_cspc
         MyInfoData.Descricao_cspc = Descricao_cspc
         MyInfoData.EmpresaEscr_cspc = EmpresaEscr_cspc

@@ -875,7 +875,7 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroPresumido
     Public Function GetInfoData() As ConfigSPEDPisCofinsApuracaoLucroPresumidoInfo
 
         Dim info As ConfigSPEDPisCofinsApuracaoLucroPresumidoInfo = New ConfigSPEDPisCofinsApuracaoLucroPresumidoInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             info.NumCspc_cspca = Me.NumCspc_cspca
             info.ValorSaldoCredorIRPJ_cspca = Me.ValorSaldoCredorIRPJ_cspca
             info.ValorSaldoCredorCSLL_cspca = Me.ValorSaldoCredorCSLL_cspca

@@ -988,9 +988,9 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroReal
 	''' </summary>
 	Public Function GetInfoData() As ConfigSPEDPisCofinsApuracaoLucroRealInfo
 		Dim objInfo As ConfigSPEDPisCofinsApuracaoLucroRealInfo = New ConfigSPEDPisCofinsApuracaoLucroRealInfo()
-		' The fields are read only when the cursor is not at both BOF and EOF. Otherwise the
+		' The fields are read only when the cursor is at neither BOF nor EOF. Otherwise the
 		' object comes back as it was created, with no values copied.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.NumCspc_cspca = NumCspc_cspca
 			objInfo.CodigoDemResultadoDRE_cspca = CodigoDemResultadoDRE_cspca
 			objInfo.CodigoDemAdicoesIRPJ_cspca = CodigoDemAdicoesIRPJ_cspca

@@ -1629,9 +1629,9 @@ Public MustInherit Class _ConfigSPEDPisCofinsConta
     Public Function GetInfoData() As ConfigSPEDPisCofinsContaInfo
         Dim objConfigSPEDPisCofinsContaInfo As New ConfigSPEDPisCofinsContaInfo
 
-        ' This condition is False only when BOF and EOF are both set, as on an empty view. In
+        ' This condition is False when BOF or EOF is set, where there is no current row. In
         ' that case a fresh info object with default values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objConfigSPEDPisCofinsContaInfo.NumCspc_cspcc = Me.NumCspc_cspcc
             objConfigSPEDPisCofinsContaInfo.CAP_cspcc = Me.CAP_cspcc
             objConfigSPEDPisCofinsContaInfo.AnoPlc_cspcc = Me.AnoPlc_cspcc

@@ -1406,9 +1406,9 @@ Public MustInherit Class _ConfigSeguroAuto
 
     Public Function GetInfoData() As ConfigSeguroAutoInfo
         Dim objInfo As New ConfigSeguroAutoInfo()
-        ' The fields are read unless the view is at both BOF and EOF, as happens when no rows are
-        ' loaded. In that case the info object keeps its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are read unless the view is at BOF or EOF, as when no row is current. In
+        ' that case the info object keeps its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Num_csa = Num_csa
             objInfo.RefDataGeracaoMes_csa = RefDataGeracaoMes_csa
             objInfo.RefDataCalcDia_csa = RefDataCalcDia_csa

@@ -544,10 +544,9 @@ Public MustInherit Class _ConfigSeguroAutoEscritura
 		Public Function GetInfoData() As ConfigSeguroAutoEscrituraInfo
 			Dim _objConfigSeguroAutoEscrituraInfo As New ConfigSeguroAutoEscrituraInfo
 
-			' Values are copied unless the view is at both BOF and EOF, which in ADO means no
-			' rows. In that case the result keeps default values: zero keys, Nothing and the
-			' minimum date.
-			If Not DefaultView.EOF() OrElse Not DefaultView.BOF() Then
+			' Values are copied unless the view is at BOF or EOF, which in ADO means no current row.
+			' In that case the result keeps default values: zero keys, Nothing and the minimum date.
+			If Not DefaultView.EOF() AndAlso Not DefaultView.BOF() Then
 				_objConfigSeguroAutoEscrituraInfo.NumCsa_csae = NumCsa_csae
 				_objConfigSeguroAutoEscrituraInfo.CodigoEscritura_csae = CodigoEscritura_csae
 				_objConfigSeguroAutoEscrituraInfo.UsrCad_csae = UsrCad_csae

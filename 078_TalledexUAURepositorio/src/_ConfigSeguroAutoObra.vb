@@ -1092,9 +1092,9 @@ Public MustInherit Class _ConfigSeguroAutoObra
 
         Dim objInfo As ConfigSeguroAutoObraInfo = New ConfigSeguroAutoObraInfo
 
-        ' This is false only when EOF and BOF are both true, which means an empty row set. In that
-        ' case the returned object keeps its default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' This is false when EOF or BOF is true, which means there is no current row. In that case
+        ' the returned object keeps its default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			objInfo.Empresa_csao = Me.Empresa_csao
 			objInfo.Obra_csao = Me.Obra_csao

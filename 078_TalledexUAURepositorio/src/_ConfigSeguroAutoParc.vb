@@ -512,9 +512,9 @@ Public MustInherit Class _ConfigSeguroAutoParc
     Public Function GetInfoData() As ConfigSeguroAutoParcInfo
 
         Dim outInfo As ConfigSeguroAutoParcInfo = New ConfigSeguroAutoParcInfo()
-        ' EOF and BOF together mean the set has no rows. In that case the returned object
+        ' EOF or BOF means the set has no current row. In that case the returned object
         ' keeps its default values instead of failing on a field read.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             With outInfo
                 .NumCsa_csap = NumCsa_csap

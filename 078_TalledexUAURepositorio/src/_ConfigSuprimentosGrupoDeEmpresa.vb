@@ -2627,9 +2627,9 @@ End Class
 	Public Function GetInfoData() As ConfigSuprimentosGrupoDeEmpresaInfo
      Dim objConfigSuprimentosGrupoDeEmpresaInfo As New ConfigSuprimentosGrupoDeEmpresaInfo
 
-     ' The body is skipped only when EOF and BOF are both set, as on an empty recordset. In that
-     ' case the returned info keeps all its defaults.
-     If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+     ' The body is skipped when EOF or BOF is set, where there is no current row. In that case
+     ' the returned info keeps all its defaults.
+     If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
        objConfigSuprimentosGrupoDeEmpresaInfo.CodGrpEmp_csge = CodGrpEmp_csge
        objConfigSuprimentosGrupoDeEmpresaInfo.ApropriaSIFrete_csge = ApropriaSIFrete_csge

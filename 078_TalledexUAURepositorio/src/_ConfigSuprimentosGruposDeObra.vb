@@ -884,10 +884,9 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
     ''' </summary>
     Public Function GetInfoData() As ConfigSuprimentosGruposDeObraInfo
         Dim objConfigSuprimentosGruposDeObraInfo As ConfigSuprimentosGruposDeObraInfo = New ConfigSuprimentosGruposDeObraInfo()
-        ' On an empty recordset, EOF and BOF are both true, so nothing is copied and the returned
-        ' Info keeps its defaults. Columns that are NULL are also left at the Info object's
-        ' default.
-        If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' With no current row, EOF or BOF is true, so nothing is copied and the returned Info
+        ' keeps its defaults. Columns that are NULL are also left at the Info object's default.
+        If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objConfigSuprimentosGruposDeObraInfo.CodGrpObra_csgo = Me.CodGrpObra_csgo
             objConfigSuprimentosGruposDeObraInfo.TipoOrdemCompra_csgo = Me.TipoOrdemCompra_csgo
             If IsColumnNull(ColumnNames.EnderecoEntrega_csgo) Then

@@ -1651,7 +1651,7 @@ Public MustInherit Class _ConfigTributacao
         ' are set.
         Dim objConfigTributacaoInfo As ConfigTributacaoInfo = New ConfigTributacaoInfo()
 
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 	        objConfigTributacaoInfo.CodTipoTrib_ctrib = Me.CodTipoTrib_ctrib
 	        objConfigTributacaoInfo.Descricao_ctrib = Me.Descricao_ctrib
 

@@ -920,9 +920,9 @@ End Class
 
        Public Function GetInfoData() As ConfigUsuariosInfo
 	Dim info As New ConfigUsuariosInfo
-       ' The condition fails only when the view is at both BOF and EOF. In that case an info
-       ' object with no fields set is returned.
-       If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+       ' The condition fails when the view is at BOF or EOF. In that case an info object
+       ' with no fields set is returned.
+       If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
            info.Usuario_cfg = Me.Usuario_cfg
 									info.Configuracao_cfg = Me.Configuracao_cfg
 									info.Valor_cfg = Me.Valor_cfg

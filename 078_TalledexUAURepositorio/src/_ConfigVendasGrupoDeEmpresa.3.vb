@@ -394,10 +394,10 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
 
     Public Function GetInfoData() As ConfigVendasGrupoDeEmpresaInfo
         Dim objConfigVendasGrupoDeEmpresaInfo As New ConfigVendasGrupoDeEmpresaInfo
-        ' This is true unless EOF and BOF are both set, which happens on an empty view. In
-        ' that case the returned Info keeps every field at its initial value. The function
-        ' never returns Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is true unless EOF or BOF is set, which happens when there is no current
+        ' row. In that case the returned Info keeps every field at its initial value. The
+        ' function never returns Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objConfigVendasGrupoDeEmpresaInfo.CodGrpEmp_cvge = CodGrpEmp_cvge
             objConfigVendasGrupoDeEmpresaInfo.ReservarComProposta_cvge = ReservarComProposta_cvge
             objConfigVendasGrupoDeEmpresaInfo.ConfirmarReservaAluguelComTaxa_cvge = ConfirmarReservaAluguelComTaxa_cvge

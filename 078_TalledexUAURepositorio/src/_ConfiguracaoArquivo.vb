@@ -1399,9 +1399,9 @@ Public MustInherit Class _ConfiguracaoArquivo
 
     Public Function GetInfoData() As ConfiguracaoArquivoInfo
         Dim objConfiguracaoArquivoInfo As New ConfiguracaoArquivoInfo()
-        ' The fields are copied unless the cursor is at both BOF and EOF, which is the
-        ' empty-set case. An empty set returns a fresh info with its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied unless the cursor is at BOF or EOF, where there is no
+        ' current row. Then a fresh info with its defaults is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objConfiguracaoArquivoInfo.Id_cfga = Me.Id_cfga
             objConfiguracaoArquivoInfo.Descricao_cfga = Me.Descricao_cfga
             objConfiguracaoArquivoInfo.TipoEstrutura_cfga = Me.TipoEstrutura_cfga

@@ -1231,9 +1231,9 @@ Dim strColuna As String = ""
     Public Function GetInfoData() As ConfiguracaoEmailInfo
         Dim objConfiguracaoEmailInfo As ConfiguracaoEmailInfo = New ConfiguracaoEmailInfo()
 
-        ' When the cursor is at both BOF and EOF, as on an empty recordset, the info object is
+        ' When the cursor is at BOF or EOF, where there is no current row, the info object is
         ' returned with every property at its default.
-        If Not(CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse Not(CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        If Not(CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not(CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objConfiguracaoEmailInfo.ServidorSmtp_ConfEm = Me.ServidorSmtp_ConfEm
             ' For a null column the matching info property is left at its default rather than
             ' given a value.

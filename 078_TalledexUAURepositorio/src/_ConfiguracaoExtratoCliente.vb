@@ -466,9 +466,9 @@ Public MustInherit Class _ConfiguracaoExtratoCliente
 
         Dim objConfiguracaoExtratoClienteInfo As New ConfiguracaoExtratoClienteInfo
 
-        ' The fields are copied unless EOF and BOF are both set, which is the state of a set with
-        ' no rows. In that case the object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied unless EOF or BOF is set, which is the state with no current row.
+        ' In that case the object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objConfiguracaoExtratoClienteInfo.Campo_cec	        = Me.Campo_cec
             objConfiguracaoExtratoClienteInfo.Valor_cec	        = Me.Valor_cec

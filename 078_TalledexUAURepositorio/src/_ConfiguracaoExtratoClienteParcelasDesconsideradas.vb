@@ -404,9 +404,9 @@ Public MustInherit Class _ConfiguracaoExtratoClienteParcelasDesconsideradas
 
     Public Function GetInfoData() As ConfiguracaoExtratoClienteParcelasDesconsideradasInfo
         Dim obj As New ConfiguracaoExtratoClienteParcelasDesconsideradasInfo
-        ' With no rows, both EOF and BOF are true and the object comes back with TipoPar_cecp
+        ' With no current row, EOF or BOF is true and the object comes back with TipoPar_cecp
         ' Nothing and TipoVisao_cecp 0.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             obj.TipoPar_cecp = Me.TipoPar_cecp
             obj.TipoVisao_cecp = Me.TipoVisao_cecp
         End If

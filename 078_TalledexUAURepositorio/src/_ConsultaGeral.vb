@@ -721,14 +721,14 @@ Public MustInherit Class _ConsultaGeral
     End Sub
 
     ''' <summary>
-    ''' Returns a copy of the current row. Fields are copied unless the view is both BOF and EOF,
-    ''' which is the empty-set case. In that case a new ConsultaGeralInfo with default values is
-    ''' returned, never Nothing.
+    ''' Returns a copy of the current row. Fields are copied unless the view is at BOF or EOF,
+    ''' where there is no current row. In that case a new ConsultaGeralInfo with default values
+    ''' is returned, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As ConsultaGeralInfo
         Dim objConsultaGeralInfo As New ConsultaGeralInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objConsultaGeralInfo.Num_cgr = Me.Num_cgr
             objConsultaGeralInfo.ClausulaSql_cgr = Me.ClausulaSql_cgr
             objConsultaGeralInfo.Descr_cgr = Me.Descr_cgr

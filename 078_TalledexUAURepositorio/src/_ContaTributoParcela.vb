@@ -2578,15 +2578,15 @@ End Sub
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. With no rows at all, where EOF and BOF are
-	''' both true, it returns an info object with nothing set.
+	''' Copies the current row into a new info object. With no current row, where EOF or BOF is
+	''' true, it returns an info object with nothing set.
 	''' </summary>
 	Public Function GetInfoData() As ContaTributoParcelaInfo
 
 		Dim objContaTributoParcelaInfo As New ContaTributoParcelaInfo
 		
 		'Caso o DefaultView não tenha dados, retorna um objeto vazio
-		If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then Return objContaTributoParcelaInfo
+		If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then Return objContaTributoParcelaInfo
 		
 		objContaTributoParcelaInfo.TipoCt_ctp = TipoCt_ctp
 		objContaTributoParcelaInfo.NumCt_ctp = NumCt_ctp

@@ -1857,12 +1857,12 @@ Inherits SqlClientEntity
     End Sub
 
 	''' <summary>
-	''' Returns a ContaVinculoInfo holding the current row. When the view is empty (BOF and EOF
-	''' together), every field keeps its default value.
+	''' Returns a ContaVinculoInfo holding the current row. When the view has no current row
+	''' (BOF or EOF), every field keeps its default value.
 	''' </summary>
 	Public Function GetInfoData() As ContaVinculoInfo
 		Dim Info As New ContaVinculoInfo
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 
 			Info.Id_cv = Me.Id_cv

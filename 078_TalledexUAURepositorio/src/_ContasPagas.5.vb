@@ -144,17 +144,17 @@ Partial Public MustInherit Class _ContasPagas
 #Region "GetInfoData"
 
     ''' <summary>
-    ''' Copies the current row into a new ContasPagasInfo. On an empty recordset the object comes
-    ''' back with every property at its default. The key columns, CodForn_Pag and DataVencParc_Pag
-    ''' are copied without a null check, so those columns are expected to hold a value on every row.
+    ''' Copies the current row into a new ContasPagasInfo. With no current row the object comes back
+    ''' with every property at its default. The key columns, CodForn_Pag and DataVencParc_Pag are
+    ''' copied without a null check, so those columns are expected to hold a value on every row.
     ''' </summary>
     Public Function GetInfoData() As ContasPagasInfo
 
         Dim objContasPagasInfo = New ContasPagasInfo()
 
-        ' EOF and BOF are both true only on an empty recordset. Because of OrElse, the copy is
-        ' skipped only when both flags are set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' EOF or BOF is true when there is no current row. Because of AndAlso, the copy is
+        ' skipped when either flag is set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objContasPagasInfo.NumProc_Pag = NumProc_Pag
 

@@ -446,7 +446,7 @@ Partial Public MustInherit Class _ContasReceber
 
         With Me
             '#proteção para não acessar dados de um DataAdapter Vazio
-            If Not .DefaultView.EOF OrElse Not .DefaultView.BOF Then
+            If Not .DefaultView.EOF AndAlso Not .DefaultView.BOF Then
 
                 objContasReceberInfo.NumParc_Prc = Me.NumParc_Prc
 

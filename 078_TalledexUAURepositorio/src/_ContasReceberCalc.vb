@@ -2850,9 +2850,9 @@ Public MustInherit Class _ContasReceberCalc
 	Public Function GetInfoData() As ContasReceberCalcInfo
 	
 		Dim objContasReceberCalcInfo As New ContasReceberCalcInfo() 
-		' The copy is skipped only for an empty recordset, where BOF and EOF are both true. In
-		' that case a default ContasReceberCalcInfo is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The copy is skipped when there is no current row, where BOF or EOF is true. In that
+		' case a default ContasReceberCalcInfo is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 		
 			' Values are read through the typed getters from whichever row is current.
 			objContasReceberCalcInfo.Empresa_crc = Me.Empresa_crc

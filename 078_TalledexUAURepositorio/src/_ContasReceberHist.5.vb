@@ -302,15 +302,15 @@ Partial Public MustInherit Class _ContasReceberHist
     End Sub
 
     ''' <summary>
-    ''' Builds a record from the row under the cursor. When the view is at both BOF and EOF, the
+    ''' Builds a record from the row under the cursor. When the view is at BOF or EOF, the
     ''' record comes back with no fields assigned.
     ''' </summary>
     Public Function GetInfoData() As ContasReceberHistInfo
 
         Dim objContasReceberHistInfo As New ContasReceberHistInfo
         With objContasReceberHistInfo
-            ' The fields are read unless the cursor is at both BOF and EOF at once.
-            If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+            ' The fields are read unless the cursor is at BOF or EOF.
+            If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
                 .NumVhist_prc = NumVhist_prc
                 .NumParc_Prc = NumParc_Prc
                 .Tipo_Prc = Tipo_Prc

@@ -1181,9 +1181,8 @@ Public MustInherit Class _ContextoLGPD
 
         Dim objContextoLGPDInfo As New ContextoLGPDInfo
 
-        ' When the view has no rows at all (EOF and BOF together), the returned info has no
-        ' values set.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' When the view has no current row (EOF or BOF), the returned info has no values set.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 
             objContextoLGPDInfo.Cod_clgpd = Me.Cod_clgpd

@@ -1373,9 +1373,9 @@ Public MustInherit Class _ContratoEspecial
 	
 		Dim objContratoEspecialInfo as New ContratoEspecialInfo()
 	
-		' The recordset is empty only when it is at BOF and EOF together. In that case an unfilled
+		' The recordset has no current row when it is at BOF or EOF. In that case an unfilled
 		' ContratoEspecialInfo is returned rather than an exception.
-		If not(Me.DefaultView.EOF AND Me.DefaultView.BOF) Then
+		If not(Me.DefaultView.EOF OR Me.DefaultView.BOF) Then
 			objContratoEspecialInfo.Empresa_ce = Me.Empresa_ce
 			objContratoEspecialInfo.Descricao_ce = Me.Descricao_ce
 			objContratoEspecialInfo.DataRegistro_ce = Me.DataRegistro_ce

@@ -1738,9 +1738,9 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
 
         Dim objEntidadeInfo As New ContratoEspecialSocioEmpresaInfo()
 
-        ' When both EOF and BOF are set, as on an empty recordset, nothing is copied. The
+        ' When EOF or BOF is set, as on an empty recordset, nothing is copied. The
         ' returned object then keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEntidadeInfo.EmpresaCe_cese = EmpresaCe_cese
             objEntidadeInfo.EmpresaSocia_cese = EmpresaSocia_cese
             objEntidadeInfo.DataCad_cese = DataCad_cese

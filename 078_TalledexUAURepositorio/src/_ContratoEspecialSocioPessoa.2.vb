@@ -221,9 +221,9 @@ Partial Public Class _ContratoEspecialSocioPessoa
     Public Function GetInfoData() As ContratoEspecialSocioPessoaInfo
         Dim objInfo as New ContratoEspecialSocioPessoaInfo()
         
-        ' Fields are read unless EOF and BOF both hold, which is the empty-recordset case; then
-        ' the returned info carries only default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read unless EOF or BOF holds, where there is no current row; then the
+        ' returned info carries only default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             
 			objInfo.CodPes_cesp = Me.CodPes_cesp
 			objInfo.Empresa_cesp = Me.Empresa_cesp

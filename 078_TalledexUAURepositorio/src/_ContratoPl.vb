@@ -1775,9 +1775,9 @@ Public MustInherit Class _ContratoPl
 
         Dim objContratoPlInfo As New ContratoPlInfo()
 
-        ' The copy is skipped only when EOF and BOF are both true, which ADO reports for an
-        ' empty recordset. When the copy is skipped, the returned object keeps its defaults.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The copy is skipped when EOF or BOF is true, which ADO reports when there is no
+        ' current row. When the copy is skipped, the returned object keeps its defaults.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objContratoPlInfo.Empresa_ContPl = Empresa_ContPl
 

@@ -731,10 +731,9 @@ Public MustInherit Class _ContratoPlHist
     ''' </summary>
     Public Function GetInfoData() As ContratoPlHistInfo
         Dim objInfo As ContratoPlHistInfo = New ContratoPlHistInfo()
-        ' The copy is skipped only when EOF and BOF are both set, which ADO reports for an
-        ' empty recordset. In that case a new info with default values is returned, not
-        ' Nothing.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The copy is skipped when EOF or BOF is set, which ADO reports when there is no
+        ' current row. In that case a new info with default values is returned, not Nothing.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.EmpresaContHist_ContPlHist = EmpresaContHist_ContPlHist
             objInfo.CodContHist_ContPlHist = CodContHist_ContPlHist
             objInfo.NumContHist_ContPlHist = NumContHist_ContPlHist

@@ -1472,9 +1472,9 @@ Public MustInherit Class _ContratoSocial
 	Public Function GetInfoData() As ContratoSocialInfo
 		' Return Info do Registro.
 		Dim _daoInfo As ContratoSocialInfo = New ContratoSocialInfo
-		' The info is returned with default values only when the view is at both BOF and EOF,
-		' which means it holds no rows.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The info is returned with default values when the view is at BOF or EOF, which
+		' means it has no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			If Me.IsColumnNull(ColumnNames.Anexos_cs) Then
 				Me.SetColumnNull(_daoInfo.ColumnNames().Anexos_cs)
 			Else

@@ -1437,10 +1437,9 @@ Public MustInherit Class _ContratoSocialHistorico
 
     Public Function GetInfoData() As ContratoSocialHistoricoInfo
         Dim objInfo As ContratoSocialHistoricoInfo = New ContratoSocialHistoricoInfo()
-        ' This holds unless EOF and BOF are both set, which happens only on an empty recordset. On
-        ' an empty set the returned Info keeps its defaults. Otherwise the values come from the
-        ' current row.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This holds unless EOF or BOF is set, which happens when there is no current row. Then
+        ' the returned Info keeps its defaults. Otherwise the values come from the current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.NumHist_csh = Me.NumHist_csh
             objInfo.Empresa_csh = Me.Empresa_csh
             objInfo.Descricao_csh = Me.Descricao_csh

@@ -2076,12 +2076,12 @@ Public MustInherit Class _ContratoSocialSocio
 
 #Region "GetInfoData"
     ''' <summary>
-    ''' Returns the current row as a new Info. When both EOF and BOF are true, meaning no rows,
+    ''' Returns the current row as a new Info. When EOF or BOF is true, meaning no current row,
     ''' the Info is returned with nothing copied into it.
     ''' </summary>
     Public Function GetInfoData() As ContratoSocialSocioInfo
         Dim objContratoSocialSocioInfo As ContratoSocialSocioInfo = New ContratoSocialSocioInfo
-        If Not (Me.DefaultView.EOF = True AndAlso Me.DefaultView.BOF = True) Then
+        If Not (Me.DefaultView.EOF = True OrElse Me.DefaultView.BOF = True) Then
             objContratoSocialSocioInfo.CodPes_css = Me.CodPes_css
             objContratoSocialSocioInfo.PorcCota_css = Me.PorcCota_css
             objContratoSocialSocioInfo.ValCota_css = Me.ValCota_css

@@ -2779,9 +2779,9 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
     ''' </summary>
     Public Function GetInfoData() As ContratoSocialSocioEmpresaHistoricoInfo
         Dim objContratoSocialSocioEmpresaHistoricoInfo As New ContratoSocialSocioEmpresaHistoricoInfo()
-        ' EOF together with BOF means the recordset has no rows. In that case an Info object
+        ' EOF or BOF means the recordset has no current row. In that case an Info object
         ' holding only its default values is returned, and no property of this entity is read.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             ' The three key columns, PorcCota_csseh and VinculoSocietario_csseh are read
             ' without a NULL check.

@@ -305,9 +305,9 @@ Partial Public Class _ContratoSocialSocioHistorico
 		' do not reach a returned Info.
 		Dim objContratoSocialSocioHistoricoInfo As ContratoSocialSocioHistoricoInfo = New ContratoSocialSocioHistoricoInfo()
 
-		' True unless both EOF and BOF are set. When both are set, as for an empty row set,
+		' True unless EOF or BOF is set. When either is set there is no current row, and
 		' the Info comes back with its defaults.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.Bof Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.Bof Then
 'NumHist_cssh
 			objContratoSocialSocioHistoricoInfo.NumHist_cssh=Me.NumHist_cssh
 'CodPes_cssh

@@ -525,9 +525,9 @@ Partial Public MustInherit Class _ContratoVenda
         ' and changing it does not change the current row.
         Dim objContratoVendaInfo As New ContratoVendaInfo
 
-        ' Fields are copied unless the view is at both BOF and EOF, as with an empty set. In
-        ' that case a default ContratoVendaInfo is returned with none of its fields set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless the view is at BOF or EOF, where there is no current row.
+        ' In that case a default ContratoVendaInfo is returned with none of its fields set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objContratoVendaInfo.Empresa_conv = Me.Empresa_conv
             objContratoVendaInfo.Obra_conv = Me.Obra_conv
             objContratoVendaInfo.NumContrato_conv = Me.NumContrato_conv

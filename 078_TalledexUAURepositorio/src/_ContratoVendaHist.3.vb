@@ -438,15 +438,15 @@ Partial Public MustInherit Class _ContratoVendaHist
     End Sub
 
     ''' <summary>
-    ''' Copies the current row of the view into a new info object. Only an empty view, where EOF and
-    ''' BOF are both true, skips the copy and returns an info holding just its defaults.
+    ''' Copies the current row of the view into a new info object. Only a view with no current row,
+    ''' where EOF or BOF is true, skips the copy and returns an info holding just its defaults.
     ''' </summary>
     Public Function GetInfoData() As ContratoVendaHistInfo
         Dim objContratoVendaHistInfo As ContratoVendaHistInfo
 
         objContratoVendaHistInfo = New ContratoVendaHistInfo
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Key columns and columns without a null check are read directly, in the same order
             ' AddNew writes them.
             objContratoVendaHistInfo.Empresa_conv = Me.Empresa_conv

@@ -1292,9 +1292,8 @@ Public MustInherit Class _ContratoVendaMedicao
         ' Copies the current row into a new info object.
         Dim objContratoVendaMedicaoInfo As ContratoVendaMedicaoInfo = New ContratoVendaMedicaoInfo
 
-        ' Only a set that is both EOF and BOF, meaning it has no rows, returns the info object
-        ' untouched.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' Only a set at EOF or BOF, meaning it has no current row, returns the info object untouched.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objContratoVendaMedicaoInfo.Empresa_cvm = Me.Empresa_cvm
             objContratoVendaMedicaoInfo.Obra_cvm = Me.Obra_cvm
             objContratoVendaMedicaoInfo.NumContrato_cvm = Me.NumContrato_cvm

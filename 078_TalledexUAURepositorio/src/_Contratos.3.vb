@@ -336,9 +336,9 @@ Partial Public MustInherit Class _Contratos
     Public Overloads Function GetInfoData() As ContratosInfo
         Dim objContratosInfo As New ContratosInfo
 
-        ' This test fails only when BOF and EOF are both true, which means the row set is empty.
-        ' In that case a blank ContratosInfo is returned and no column is read.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' This test fails when BOF or EOF is true, which means there is no current row. In that
+        ' case a blank ContratosInfo is returned and no column is read.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             objContratosInfo.Empresa_cont = Me.Empresa_cont
             objContratosInfo.Cod_cont = Me.Cod_cont

@@ -4390,14 +4390,14 @@ Public MustInherit Class _ContratosHist
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is empty, EOF and BOF are
-    ''' both true and the returned object keeps its default values.
+    ''' Copies the current row into a new info object. When there is no current row, EOF or BOF is
+    ''' true and the returned object keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As ContratosHistInfo
 
         Dim objContratosHistInfo As ContratosHistInfo = New ContratosHistInfo()
 
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
             objContratosHistInfo.Empresa_ContHist = Me.Empresa_ContHist
             objContratosHistInfo.Cod_ContHist = Me.Cod_ContHist

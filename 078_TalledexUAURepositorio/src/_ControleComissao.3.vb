@@ -409,14 +409,14 @@ Partial Public MustInherit Class _ControleComissao
 
 
 	''' <summary>
-	''' Copies the current row into a new object. When the recordset has no rows (BOF and EOF
-	''' together), the object comes back with all fields at their defaults.
+	''' Copies the current row into a new object. When the recordset has no current row (BOF
+	''' or EOF), the object comes back with all fields at their defaults.
 	''' </summary>
 	Public Function GetInfoData() As ControleComissaoInfo
 
 		Dim objControleComissaoInfo As New ControleComissaoInfo
 
-		If Not (MyBase.DefaultView.EOF AndAlso MyBase.DefaultView.BOF) Then
+		If Not (MyBase.DefaultView.EOF OrElse MyBase.DefaultView.BOF) Then
 			objControleComissaoInfo.Empresa_ctrc = Empresa_ctrc
 			objControleComissaoInfo.CodPes_ctrc = CodPes_ctrc
 			objControleComissaoInfo.Obra_ctrc = Obra_ctrc

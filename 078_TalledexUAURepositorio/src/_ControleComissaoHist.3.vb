@@ -509,9 +509,9 @@ Partial Public MustInherit Class _ControleComissaoHist
 
         Dim objControleComissaoHistInfo As New ControleComissaoHistInfo
 
-        ' The fields are skipped only when EOF and BOF both hold, as on an empty set. A new info
-        ' with its default values is then returned, never Nothing.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The fields are skipped when EOF or BOF holds, where there is no current row. A new
+        ' info with its default values is then returned, never Nothing.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objControleComissaoHistInfo.NumVhist_ctrc = Me.NumVhist_ctrc
             objControleComissaoHistInfo.NumComissao_ctrc = Me.NumComissao_ctrc

@@ -934,9 +934,9 @@ Protected Overrides Function GetInsertCommand() As Command
 
 			Dim info As ControleFisicoOrcamentoInfo = New ControleFisicoOrcamentoInfo()
 
-			' Fields are copied unless EOF and BOF are both true, meaning an empty recordset. In
+			' Fields are copied unless EOF or BOF is true, meaning there is no current row. In
 			' that case every field stays 0.
-			If ((Not Me.DefaultView.EOF) OrElse _
+			If ((Not Me.DefaultView.EOF) AndAlso _
 			  (Not Me.DefaultView.BOF)) Then
 
 				info.Num_cfo = Me.Num_cfo

@@ -867,13 +867,13 @@ Public MustInherit Class _ControleSPCSerasa
 #Region "Retornar Info"
 
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty recordset, where BOF and EOF
-    ''' are both true, no column is read and the object comes back with its default values.
+    ''' Copies the current row into a new info object. With no current row, where BOF or EOF is
+    ''' true, no column is read and the object comes back with its default values.
     ''' </summary>
     Public Function GetInfoData() As ControleSPCSerasaInfo
         Dim objControleSPCSerasaInfo As New ControleSPCSerasaInfo()
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objControleSPCSerasaInfo.Id_cspc = Me.Id_cspc
             objControleSPCSerasaInfo.Empresa_cspc = Me.Empresa_cspc

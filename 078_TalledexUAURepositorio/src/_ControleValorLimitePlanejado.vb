@@ -615,9 +615,9 @@ Public MustInherit Class _ControleValorLimitePlanejado
     ''' </summary>
     Public Function GetInfoData() As Repositorio.ControleValorLimitePlanejadoInfo
         Dim objControleValorLimitePlanejadoInfo As New ControleValorLimitePlanejadoInfo()
-        ' An empty recordset is at both BOF and EOF, and only then is a blank Info with
-        ' default field values returned. Otherwise the current row's columns are copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' A recordset with no current row is at BOF or EOF, and only then is a blank Info
+        ' with default field values returned. Otherwise the current row's columns are copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objControleValorLimitePlanejadoInfo.Obra_cvlp = Obra_cvlp
             objControleValorLimitePlanejadoInfo.Empresa_cvlp = Empresa_cvlp
             objControleValorLimitePlanejadoInfo.Num_cvlp = Num_cvlp

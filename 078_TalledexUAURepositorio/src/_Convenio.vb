@@ -1908,13 +1908,13 @@ MustInherit Public Class _Convenio
     End Sub
 
     ''' <summary>
-    ''' When the recordset is empty (EOF and BOF both true), this returns a fresh info with every
-    ''' field at its default instead of reading the columns.
+    ''' When the recordset has no current row (EOF or BOF true), this returns a fresh info with
+    ''' every field at its default instead of reading the columns.
     ''' </summary>
     Public Overloads Function GetInfoData() As ConvenioInfo
 
         Dim objConvenioInfo As ConvenioInfo = New ConvenioInfo()
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objConvenioInfo
         End If
         objConvenioInfo.Empresa_cnv = Empresa_cnv

@@ -1058,9 +1058,9 @@ Public MustInherit Class _ConversaoUnid
 
     Public Function GetInfoData() As ConversaoUnidInfo
         Dim info As ConversaoUnidInfo = New ConversaoUnidInfo()
-        ' The copy is skipped only when EOF and BOF are both true, which means no rows are
-        ' loaded. The caller then gets an info with every field at its default.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when EOF or BOF is true, which means no row is current. The
+        ' caller then gets an info with every field at its default.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             info.UnidPL_cu = Me.UnidPL_cu
             info.UnidConvertida_cu = Me.UnidConvertida_cu

@@ -860,9 +860,9 @@ Public MustInherit Class _ConversaoUnidEspecifica
 
 	Public Function GetInfoData() as ConversaoUnidEspecificaInfo
  		Dim objConversaoUnidEspecificaInfo As New ConversaoUnidEspecificaInfo
-		' This condition is false only when BOF and EOF are both true, which is the state of an
-		' empty recordset. In that case an info object with no values set is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This condition is false when BOF or EOF is true, which is the state with no current
+		' row. In that case an info object with no values set is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			
 			objConversaoUnidEspecificaInfo.CodIns_cue = Me.CodIns_cue
 			objConversaoUnidEspecificaInfo.UnidOrigem_cue = Me.UnidOrigem_cue

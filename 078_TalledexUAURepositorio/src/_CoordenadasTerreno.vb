@@ -603,9 +603,9 @@ Public MustInherit Class _CoordenadasTerreno
         '
         Dim objResult As New CoordenadasTerrenoInfo
 
-        ' Fields are copied unless the view is at both BOF and EOF, which happens only when it
-        ' holds no rows. In that case the info object is returned just as it was constructed.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless the view is at BOF or EOF, which happens when it has no
+        ' current row. In that case the info object is returned just as it was constructed.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objResult.NumSeq_CoorTerr = Me.NumSeq_CoorTerr
             objResult.Codigo_CoorTerr = Me.Codigo_CoorTerr
             objResult.Latitude_CoorTerr = Me.Latitude_CoorTerr

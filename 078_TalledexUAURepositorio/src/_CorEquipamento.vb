@@ -1041,10 +1041,10 @@ Public MustInherit Class _CorEquipamento : Inherits SqlClientEntity
     Public Function GetInfoData() As CorEquipamentoInfo
 
         Dim objCorEquipamentoInfo As New CorEquipamentoInfo
-        ' Values are copied unless EOF and BOF are both true, which is the empty recordset. In
-        ' that case a blank info object is returned. A null DataAlt or UsrAlt column leaves the
+        ' Values are copied unless EOF or BOF is true, where there is no current row. In that
+        ' case a blank info object is returned. A null DataAlt or UsrAlt column leaves the
         ' matching info member unassigned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objCorEquipamentoInfo.Codigo_CorEqu = Me.Codigo_CorEqu
             objCorEquipamentoInfo.DescCor_CorEqu = Me.DescCor_CorEqu

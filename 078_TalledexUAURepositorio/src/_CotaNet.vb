@@ -2093,9 +2093,9 @@ Public MustInherit Class _CotaNet
     Public Function GetInfoData() As CotaNetInfo
         Dim objCotaNetInfo As CotaNetInfo = New CotaNetInfo
 
-        ' This is true unless both EOF and BOF are set, which happens with an empty recordset. In
+        ' This is true unless EOF or BOF is set, which happens when there is no current row. In
         ' that case a blank CotaNetInfo is returned.
-        If (Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)) Then
+        If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
             objCotaNetInfo.Empresa_ctn = Me.Empresa_ctn
             objCotaNetInfo.NumCot_ctn = Me.NumCot_ctn
             objCotaNetInfo.DataGer_ctn = Me.DataGer_ctn

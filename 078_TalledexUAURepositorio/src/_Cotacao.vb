@@ -2172,9 +2172,9 @@ Public MustInherit Class _Cotacao
     ''' </summary>
     Public Function GetInfoData() As CotacaoInfo
         Dim objCotacaoInfo As CotacaoInfo = New CotacaoInfo
-        ' The copy runs when the view is not at EOF or not at BOF. On an empty set, where EOF
-        ' and BOF are both true, nothing is copied.
-        If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then
+        ' The copy runs only when the view is at neither EOF nor BOF. With no current row,
+        ' where EOF or BOF is true, nothing is copied.
+        If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
             objCotacaoInfo.Empresa_cot = Me.Empresa_cot
             objCotacaoInfo.Num_cot = Me.Num_cot
             ' A null column leaves the matching member of the returned object unset. The

@@ -1050,10 +1050,9 @@ Public MustInherit Class _CotacaoForn
     Public Function GetInfoData() As CotacaoFornInfo
         Dim objCotacaoFornInfo As New CotacaoFornInfo
 
-        ' A new, empty info object is returned only when the view is at EOF and at BOF
-        ' together, as it is with no rows. In every other case the current row's fields are
-        ' copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' A new, empty info object is returned when the view is at EOF or at BOF, as it is
+        ' with no current row. When a row is current, its fields are copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             With objCotacaoFornInfo
                 .Empresa_cotForn = Empresa_cotForn
                 .NumCot_cotForn = NumCot_cotForn

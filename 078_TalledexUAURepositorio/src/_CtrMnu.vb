@@ -834,9 +834,9 @@ Public MustInherit Class _CtrMnu
 
         Dim cmi As CtrMnuInfo = New CtrMnuInfo()
 
-        ' EOF and BOF are both true only for an empty set. In that case the returned object keeps
+        ' EOF or BOF is true when there is no current row. In that case the returned object keeps
         ' its defaults: NumMod_ctrmnu 0 and CodMnu_ctrmnu Nothing.
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 			cmi.NumMod_ctrmnu = Me.NumMod_ctrmnu
 			cmi.CodMnu_ctrmnu = Me.CodMnu_ctrmnu
         End If

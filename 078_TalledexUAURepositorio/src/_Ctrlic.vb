@@ -569,9 +569,9 @@ End Sub
 ' Obtem um objeto com os dados da coleçao
 Public Function GetInfoData() As CtrlicInfo
 Dim objCtrlicInfo As New CtrlicInfo()
-' A default object with unset fields comes back only when EOF and BOF are both true,
-' meaning there is no current row.
-If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+' A default object with unset fields comes back when EOF or BOF is true, meaning there
+' is no current row.
+If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 objCtrlicInfo.Term = Term
 objCtrlicInfo.Log = Log
 objCtrlicInfo.Hor = Hor

@@ -1931,9 +1931,9 @@ End Sub
 
 Public Function GetInfoData() As  CurvaABCInfo
     Dim objCurvaABCInfo As New CurvaABCInfo()
-    ' This test fails only when EOF and BOF are both true, which for an ADO recordset means it
-    ' holds no rows. In that case an empty info object is returned.
-    If Not CType(DefaultView, UAUADODB.RecordsetClass).EOF orelse Not CType(DefaultView, UAUADODB.RecordsetClass).BOF Then
+    ' This test fails when EOF or BOF is true, which for an ADO recordset means there is no
+    ' current row. In that case an empty info object is returned.
+    If Not CType(DefaultView, UAUADODB.RecordsetClass).EOF andalso Not CType(DefaultView, UAUADODB.RecordsetClass).BOF Then
         objCurvaABCInfo.Num_abc =  Me.Num_abc
         objCurvaABCInfo.EmpresaOrc_abc =  Me.EmpresaOrc_abc
         objCurvaABCInfo.ObraOrc_abc =  Me.ObraOrc_abc

@@ -1324,9 +1324,9 @@ Public MustInherit Class _CustaProprietarioCustaImovel
     Public Function GetInfoData() As CustaProprietarioCustaImovelInfo
         Dim _CustaProprietarioCustaImovelInfo As CustaProprietarioCustaImovelInfo = New CustaProprietarioCustaImovelInfo()
 
-        ' The copy is skipped only when the view is both BOF and EOF, which happens with an
-        ' empty set. In that case the returned info keeps its default values.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' The copy is skipped when the view is at BOF or EOF, which happens with no current
+        ' row. In that case the returned info keeps its default values.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             _CustaProprietarioCustaImovelInfo.Empresa_cpci = Me.Empresa_cpci
             _CustaProprietarioCustaImovelInfo.Prod_cpci = Me.Prod_cpci
             _CustaProprietarioCustaImovelInfo.NumPer_cpci = Me.NumPer_cpci

@@ -899,12 +899,12 @@ Public Sub Delete(objCustaProprietarioRecebPtoDivInfo As CustaProprietarioRecebP
 End Sub
 
 ''' <summary>
-''' This reads the current row into a new Info. With an empty set, where BOF and EOF are both
+''' This reads the current row into a new Info. With no current row, where BOF or EOF is
 ''' true, the Info comes back with none of its fields assigned.
 ''' </summary>
 Public Function GetInfoData() As CustaProprietarioRecebPtoDivInfo
 	Dim objCustaProprietarioRecebPtoDivInfo As New CustaProprietarioRecebPtoDivInfo
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then		
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then		
 		objCustaProprietarioRecebPtoDivInfo.EmpresaCpd_cprd = Me.EmpresaCpd_cprd
 		objCustaProprietarioRecebPtoDivInfo.ProdCpd_cprd = Me.ProdCpd_cprd
 		objCustaProprietarioRecebPtoDivInfo.NumPerCpd_cprd = Me.NumPerCpd_cprd

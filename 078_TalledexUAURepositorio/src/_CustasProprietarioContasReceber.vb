@@ -1644,9 +1644,9 @@ Public MustInherit Class _CustasProprietarioContasReceber
 
         objCustasProprietarioContasReceberInfo = New CustasProprietarioContasReceberInfo()
         
-        ' Fields are copied unless the view is at both BOF and EOF, which is the empty set. In
-        ' that case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless the view is at BOF or EOF, where there is no current row.
+        ' In that case the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objCustasProprietarioContasReceberInfo.EmpresaCpd_cpcr = Me.EmpresaCpd_cpcr
 			objCustasProprietarioContasReceberInfo.ProdCpd_cpcr = Me.ProdCpd_cpcr

@@ -2056,9 +2056,9 @@ Public MustInherit Class _CustasProprietarioDesconto
 
             Dim objReturnInfo As New CustasProprietarioDescontoInfo()
 
-            ' The condition is false only when BOF and EOF are both true, which means an empty
-            ' view. In that case the returned object keeps its default values and is not Nothing.
-            If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+            ' The condition is false when BOF or EOF is true, which means there is no current
+            ' row. In that case the returned object keeps its default values and is not Nothing.
+            If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                 objReturnInfo.EmpresaCpd_cpds = Me.EmpresaCpd_cpds
 				objReturnInfo.ProdCpd_cpds = Me.ProdCpd_cpds
 				objReturnInfo.NumPerCpd_cpds = Me.NumPerCpd_cpds

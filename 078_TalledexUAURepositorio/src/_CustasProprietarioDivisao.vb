@@ -3276,9 +3276,9 @@ Public MustInherit Class _CustasProprietarioDivisao
         
         Dim objCustasProprietarioDivisaoInfo As New CustasProprietarioDivisaoInfo()
 
-        ' The copy is skipped only when BOF and EOF are both true, which ADO reports for a
-        ' recordset with no rows.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when BOF or EOF is true, which ADO reports when there is no
+        ' current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             
             ' Key and required columns are read with the typed getters without a null test.
             objCustasProprietarioDivisaoInfo.Empresa_cpd = Me.Empresa_cpd

@@ -202,9 +202,9 @@ Partial Public MustInherit Class _CustasProprietarioDivisaoApuracao
 	Public Function GetInfoData() As CustasProprietarioDivisaoApuracaoInfo 
 		Dim objCustasProprietarioDivisaoApuracaoInfo As New CustasProprietarioDivisaoApuracaoInfo	
   
-		' Fields are copied only when the recordset is not both EOF and BOF. For an empty
-		' recordset the returned info keeps its defaults.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Fields are copied only when the recordset is at neither EOF nor BOF. With no
+		' current row the returned info keeps its defaults.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 				
 			objCustasProprietarioDivisaoApuracaoInfo.Num_cpda = Me.Num_cpda
 			objCustasProprietarioDivisaoApuracaoInfo.Empresa_cpda = Me.Empresa_cpda

@@ -1378,9 +1378,9 @@ Public MustInherit Class _CustasProprietarioDivisaoApuracaoImpostoRetido
     ''' </summary>
     Public Function GetInfoData() As CustasProprietarioDivisaoApuracaoImpostoRetidoInfo
         Dim obj As CustasProprietarioDivisaoApuracaoImpostoRetidoInfo = New CustasProprietarioDivisaoApuracaoImpostoRetidoInfo()
-		' EOF and BOF are both true only when there are no rows. In that case a new info object
-		' with default values is returned.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)Then
+		' EOF or BOF is true when there is no current row. In that case a new info object with
+		' default values is returned.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)Then
 			obj.NumCpda_cpdi = Me.NumCpda_cpdi
 			obj.TipoImposto_cpdi = Me.TipoImposto_cpdi
 			obj.CAP_cpdi = Me.CAP_cpdi

@@ -648,9 +648,9 @@ Partial Public MustInherit Class _CustasProprietarioRetencao
     
         Dim objCustasProprietarioRetencaoInfo As New CustasProprietarioRetencaoInfo()
 
-        ' This is true unless EOF and BOF both hold, that is, unless there are no rows. An empty
-        ' set returns an Info with default field values.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' This is true unless EOF or BOF holds, that is, unless there is no current row. With no
+        ' current row an Info with default field values is returned.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             
 			objCustasProprietarioRetencaoInfo.EmpresaCpd_cpr = EmpresaCpd_cpr
 			objCustasProprietarioRetencaoInfo.ProdCpd_cpr = ProdCpd_cpr

@@ -1482,13 +1482,13 @@ Public MustInherit Class _CustasTipo
     End Sub
     
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is empty, the info comes back
-    ''' with all values at their defaults.
+    ''' Copies the current row into a new info object. When the view has no current row, the info
+    ''' comes back with all values at their defaults.
     ''' </summary>
     Public Function GetInfoData() As CustasTipoInfo
         Dim objCustasTipoInfo As CustasTipoInfo = New CustasTipoInfo()        
-        ' The copy is skipped only when the view is at both BOF and EOF, which is the empty case.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' The copy is skipped when the view is at BOF or EOF, where there is no current row.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
       
 			objCustasTipoInfo.Num_Ctp = Num_Ctp     	
 			objCustasTipoInfo.Descr_Ctp = Descr_Ctp     	

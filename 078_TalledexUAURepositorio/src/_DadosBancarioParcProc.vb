@@ -1579,9 +1579,9 @@ End Class
 
 		Dim objDadosBancarioParcProcInfo As DadosBancarioParcProcInfo = New DadosBancarioParcProcInfo
 
-        ' An empty set, with both EOF and BOF, returns a blank info. Otherwise the current row is
-        ' copied.
-        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+        ' A position with no current row, at EOF or BOF, returns a blank info. Otherwise the
+        ' current row is copied.
+        If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
 
 				objDadosBancarioParcProcInfo.Id_dbp = Me.Id_dbp
 			objDadosBancarioParcProcInfo.Empresa_dbp = Me.Empresa_dbp

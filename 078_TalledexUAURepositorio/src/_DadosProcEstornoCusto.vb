@@ -188,13 +188,13 @@ Partial Public MustInherit Class _DadosProcEstornoCusto
 
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the view is both at BOF and at EOF, the
-    ''' info keeps its default values.
+    ''' Copies the current row into a new info. When the view is at BOF or at EOF, the info
+    ''' keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As DadosProcEstornoCustoInfo
         Dim objDadosProcEstornoCustoInfo As New DadosProcEstornoCustoInfo
 
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             objDadosProcEstornoCustoInfo.NumCont_dest = Me.NumCont_dest
             objDadosProcEstornoCustoInfo.Empresa_dest = Me.Empresa_dest
             objDadosProcEstornoCustoInfo.Obra_dest = Me.Obra_dest

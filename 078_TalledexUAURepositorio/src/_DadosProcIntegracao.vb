@@ -2270,10 +2270,9 @@ Public MustInherit Class _DadosProcIntegracao
 
         Dim objDadosProcIntegracaoInfo As New DadosProcIntegracaoInfo
 
-        ' The copy is skipped only when BOF and EOF are both true, which is how ADO reports an
-        ' empty recordset. In that case the returned Info is the untouched new instance, never
-        ' Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when BOF or EOF is true, which is how ADO reports that there is no
+        ' current row. In that case the returned Info is the untouched new instance, never Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' The key columns, CodForn_Proc, StatusRegistro_Proc, ReplanejarAutomatico_Proc
             ' and GerarDocFiscal_proc are read with no null test. These are the same columns

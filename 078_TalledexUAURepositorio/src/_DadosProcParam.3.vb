@@ -261,9 +261,9 @@ Partial Public MustInherit Class _DadosProcParam
     ''' </summary>
     Public Function GetInfoData() As DadosProcParamInfo
         Dim objDadosProcParamInfo As New DadosProcParamInfo
-        ' EOF and BOF are both true only when the recordset has no rows. An empty info object is
+        ' EOF or BOF is true when the recordset has no current row. An empty info object is
         ' returned then instead of reading fields from a row that does not exist.
-        If CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF Then
+        If CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF Then
             Return objDadosProcParamInfo
         End If
         objDadosProcParamInfo.Empresa_ProcPar = Me.Empresa_ProcPar

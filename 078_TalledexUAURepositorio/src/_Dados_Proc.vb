@@ -2403,13 +2403,13 @@ Public MustInherit Class _Dados_Proc
     End Sub
 
   ''' <summary>
-  ''' Copies the current row into a new info object. With no rows the object comes back empty.
+  ''' Copies the current row into a new info object. With no current row the object comes back empty.
   ''' </summary>
   Public Function GetInfoData() As Dados_ProcInfo
     Dim objDados_ProcInfo As New Dados_ProcInfo
-    ' Eof and Bof are both true only when there are no rows. In that case the info object is
+    ' Eof or Bof is true when there is no current row. In that case the info object is
     ' returned with no field set.
-    If Not (DefaultView.Eof And DefaultView.Bof) Then
+    If Not (DefaultView.Eof Or DefaultView.Bof) Then
       ' Key fields are copied directly. The other columns are copied only when they are not NULL,
       ' so a NULL column leaves that field of the returned object unassigned.
       objDados_ProcInfo.Empresa_proc = Empresa_proc

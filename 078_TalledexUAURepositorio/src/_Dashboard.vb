@@ -640,13 +640,13 @@ Public MustInherit Class _Dashboard
         End Try        
     End Sub
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is empty, both EOF and BOF
-    ''' are true and a blank info object is returned. For the four nullable columns, a null in the
+    ''' Copies the current row into a new info object. When there is no current row, EOF or BOF is
+    ''' true and a blank info object is returned. For the four nullable columns, a null in the
     ''' current row leaves the matching info property unassigned.
     ''' </summary>
     Public Function GetInfoData() As DashboardInfo 
         Dim objDashboardInfo  As New DashboardInfo()
-        If (Not Me.DefaultView.EOF ) OrElse  (Not Me.DefaultView.BOF) Then        
+        If (Not Me.DefaultView.EOF ) AndAlso  (Not Me.DefaultView.BOF) Then        
 			objDashboardInfo.Num_dash = Me.Num_dash
 			objDashboardInfo.NumDashMod_dash = Me.NumDashMod_dash
 			objDashboardInfo.Nome_dash = Me.Nome_dash

@@ -698,10 +698,10 @@ Public MustInherit Class _DashboardModelo
     Public Function GetInfoData() As DashboardModeloInfo
         Dim objDashboardModeloInfo As New DashboardModeloInfo
 
-        ' The fields are copied unless BOF and EOF are both set, that is, unless the view has
-        ' no rows. In that case the returned object carries only its default values, and a
-        ' zero key cannot be told apart from a real one.
-        If (MyBase.DefaultView.EOF = False OrElse MyBase.DefaultView.BOF = False) Then
+        ' The fields are copied unless BOF or EOF is set, that is, unless the view has no
+        ' current row. In that case the returned object carries only its default values, and
+        ' a zero key cannot be told apart from a real one.
+        If (MyBase.DefaultView.EOF = False AndAlso MyBase.DefaultView.BOF = False) Then
             objDashboardModeloInfo.Num_dashmod = Me.Num_dashmod
             objDashboardModeloInfo.NumEtc_dashmod = Me.NumEtc_dashmod
             objDashboardModeloInfo.NumCons_dashmod = Me.NumCons_dashmod

@@ -508,13 +508,13 @@ Public MustInherit Class _DashboardParametro
 #End Region
 
 	''' <summary>
-	''' When the recordset is empty (both BOF and EOF), this returns a new Info object with no
-	''' fields copied.
+	''' When the recordset has no current row (BOF or EOF), this returns a new Info object
+	''' with no fields copied.
 	''' </summary>
 	Public Function GetInfoData() As DashboardParametroInfo
 
 		Dim objDashboardParametroInfo As DashboardParametroInfo = New DashboardParametroInfo()
-		If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+		If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 			objDashboardParametroInfo.NumDash_dashp = Me.NumDash_dashp
 			objDashboardParametroInfo.NumCons_dashp = Me.NumCons_dashp
 			objDashboardParametroInfo.Parametro_dashp = Me.Parametro_dashp

@@ -187,9 +187,9 @@ Partial Public Class _DataTVenc
 
     Public Function GetInfoData() As DataTVencInfo
         Dim objdtvinfo As New DataTVencInfo
-        ' Fields are copied unless the view is both EOF and BOF, which means it has no rows.
-        ' In that case the returned object keeps its default values.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' Fields are copied unless the view is at EOF or BOF, which means it has no current
+        ' row. In that case the returned object keeps its default values.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objdtvinfo.CodTV_dtv = Me.CodTV_dtv
             objdtvinfo.Data_dtv = Me.Data_dtv
         End If

@@ -1243,7 +1243,7 @@ End Sub
        objDeParaESocialInfo = New DeParaESocialInfo()
 
        ' Caso o Recordset Esteja Vazio
-       If ((Me.DefaultView.EOF) AndAlso (Me.DefaultView.BOF))Then
+       If ((Me.DefaultView.EOF) OrElse (Me.DefaultView.BOF))Then
            Return objDeParaESocialInfo
        End If
 

@@ -437,7 +437,7 @@ Public MustInherit Class _DeParaEstrutura
 		Public Function GetInfoData() As DeParaEstruturaInfo 
 			Dim objDeParaEstruturaInfo As New DeParaEstruturaInfo()
 			
-			If not(me.DefaultView.EOF) OrElse (NOT(me.defaultview.BOF)) Then 
+			If not(me.DefaultView.EOF) AndAlso (NOT(me.defaultview.BOF)) Then 
 					
 				objDeParaEstruturaInfo.CodEstrutOrig_DPEst = CodEstrutOrig_DPEst
 				objDeParaEstruturaInfo.CodEstrutUau_DPEst = CodEstrutUau_DPEst

@@ -467,13 +467,12 @@ Inherits SqlClientEntity
     End Sub
 
     ''' <summary>
-    ''' The fields are copied unless BOF and EOF are both set, which is the case for an empty
-    ''' recordset. Then the returned object has all three fields Nothing, and ValidaDadosNotNull
-    ''' would reject it.
+    ''' The fields are copied unless BOF or EOF is set, which is the case when there is no current row.
+    ''' Then the returned object has all three fields Nothing, and ValidaDadosNotNull would reject it.
     ''' </summary>
     Public Function GetInfoData() As DeParaimportaFolhaInfo
         Dim objDeParaimportaFolhaInfo As New DeParaimportaFolhaInfo
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objDeParaimportaFolhaInfo.Origem_DPImpFol = Origem_DPImpFol
             objDeParaimportaFolhaInfo.ValorPara_DPImpFol = ValorPara_DPImpFol
             objDeParaimportaFolhaInfo.ValorDe_DPImpFol = ValorDe_DPImpFol

@@ -283,14 +283,14 @@ Partial Public MustInherit Class _DecimoTerceiro
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new DecimoTerceiroInfo. On an empty recordset it returns an
+    ''' Copies the current row into a new DecimoTerceiroInfo. With no current row it returns an
     ''' object holding only default values, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As DecimoTerceiroInfo
         Dim objInfo As New DecimoTerceiroInfo
-        ' ADO sets BOF and EOF together only when the recordset has no rows, so the copy is
-        ' skipped only in that case.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' ADO sets BOF or EOF when the recordset has no current row, and the copy is
+        ' skipped in that case.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.NumCapRH_DTer = NumCapRH_DTer
             objInfo.DataFolha_DTer = DataFolha_DTer
             objInfo.Empresa_DTer = Empresa_DTer

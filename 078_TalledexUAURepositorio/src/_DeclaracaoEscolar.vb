@@ -673,9 +673,8 @@ Public MustInherit Class _DeclaracaoEscolar
 
         Dim objDeclaracaoEscolarInfo As DeclaracaoEscolarInfo = New DeclaracaoEscolarInfo()
 
-        ' EOF and BOF together mean no rows. In that case the returned Info keeps all its default
-        ' values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF means no current row. In that case the returned Info keeps all its default values.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objDeclaracaoEscolarInfo.CodFunc_DecEscolar = Me.CodFunc_DecEscolar
             objDeclaracaoEscolarInfo.CodDepCad_DecEscolar = Me.CodDepCad_DecEscolar

@@ -707,9 +707,9 @@ Public MustInherit Class _DeclaracoesMunicipais
 	Public Function GetInfoData() As DeclaracoesMunicipaisInfo 
 		Dim objDeclaracoesMunicipaisInfo As New DeclaracoesMunicipaisInfo
 
-		' This test is false only when the view is at both BOF and EOF, which is the empty set. In
+		' This test is false when the view is at BOF or EOF, where there is no current row. In
 		' that case the caller gets a new info object holding only default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objDeclaracoesMunicipaisInfo.Num_dm = Me.Num_dm
 			objDeclaracoesMunicipaisInfo.Empresa_dm = Me.Empresa_dm
 			objDeclaracoesMunicipaisInfo.DataGeracao_dm = Me.DataGeracao_dm

@@ -1372,9 +1372,9 @@ Public MustInherit Class _DeclaracoesMunicipaisNotasFiscais
 
     Public Function GetInfoData() As DeclaracoesMunicipaisNotasFiscaisInfo
         Dim EntityInfo As New DeclaracoesMunicipaisNotasFiscaisInfo
-        ' Fields are copied unless the view is at both BOF and EOF, which is the empty case. An
-        ' empty view returns an info with default values.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' Fields are copied unless the view is at BOF or EOF, where there is no current row.
+        ' Then an info with default values is returned.
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             EntityInfo.Num_dmnf = Me.Num_dmnf
             EntityInfo.NumDm_dmnf = Me.NumDm_dmnf
             EntityInfo.TipoNF_dmnf = Me.TipoNF_dmnf

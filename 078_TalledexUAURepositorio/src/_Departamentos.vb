@@ -514,12 +514,12 @@ Partial Public MustInherit Class _Departamentos
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new DepartamentosInfo. An empty recordset has both BOF and
-    ''' EOF true, so this returns an object with no fields set.
+    ''' Copies the current row into a new DepartamentosInfo. With no current row BOF or EOF is
+    ''' true, so this returns an object with no fields set.
     ''' </summary>
     Public Function GetInfoData() As DepartamentosInfo
         Dim objInfo As DepartamentosInfo = New DepartamentosInfo()
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Cod_cad = Me.Cod_cad
             objInfo.Descr_cad = Me.Descr_cad
             If MyBase.IsColumnNull("Anexos_cad") Then

@@ -3285,10 +3285,9 @@ Public MustInherit Class _Dependente
     Public Function GetInfoData() As DependenteInfo
         Dim objDependenteInfo As DependenteInfo = New DependenteInfo()
 
-        ' The condition is false only when EOF and BOF are both set, which is the empty-set
-        ' case. In that case a blank DependenteInfo is returned with every field at its
-        ' default.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when EOF or BOF is set, where there is no current row. In
+        ' that case a blank DependenteInfo is returned with every field at its default.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objDependenteInfo.CodFunc_Dep = Me.CodFunc_Dep
             objDependenteInfo.CodDepCad_Dep = Me.CodDepCad_Dep
             ' When the column is null, the info field is not assigned and keeps its

@@ -1946,9 +1946,9 @@ Public MustInherit Class _Depreciacao
     Public Function GetInfoData() As DepreciacaoInfo
 		Dim objInfo As DepreciacaoInfo = New DepreciacaoInfo
 
-        ' This is true unless the view is at both BOF and EOF, as happens with no rows. In that
-        ' case the info is returned with every field at its default.
-        If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then
+        ' This is true unless the view is at BOF or EOF, as happens with no current row. In
+        ' that case the info is returned with every field at its default.
+        If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
 			objInfo.Cod_dep = Me.Cod_dep
 
 			' A null column is not copied, so the matching info field keeps its default value.

@@ -1162,10 +1162,10 @@ Public MustInherit Class _DepreciacaoAno
 	Public Function GetInfoData() As DepreciacaoAnoInfo
 		Dim objDepreciacaoAnoInfo As DepreciacaoAnoInfo = New DepreciacaoAnoInfo()
 
-		' EOF and BOF are both true only when the recordset has no rows. In that case a blank info
-		' with default field values is returned instead of Nothing, so callers cannot detect an
-		' empty set by testing for Nothing.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		' EOF or BOF is true when the recordset has no current row. In that case a blank info with
+		' default field values is returned instead of Nothing, so callers cannot detect a missing
+		' row by testing for Nothing.
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			objDepreciacaoAnoInfo.NumPat_DepAno = Me.NumPat_DepAno
 			objDepreciacaoAnoInfo.Ano_DepAno = Me.Ano_DepAno
 			objDepreciacaoAnoInfo.Valor_DepAno = Me.Valor_DepAno

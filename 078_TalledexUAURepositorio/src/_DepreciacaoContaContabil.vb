@@ -1248,10 +1248,9 @@ Public MustInherit Class _DepreciacaoContaContabil
     ''' </summary>
     Public Function GetInfoData() As DepreciacaoContaContabilInfo
         Dim obj As New DepreciacaoContaContabilInfo
-        ' This is false only when EOF and BOF are both true, which means an empty set. In that
-        ' case an info object with default values is returned. If the cursor is past the last
-        ' row of a non-empty set, this condition is still true and the fields are read.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' This is false when EOF or BOF is true, which means there is no current row. In that
+        ' case an info object with default values is returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             obj.CodDep_depcc = Me.CodDep_depcc
             obj.NumMscPlc_depcc = Me.NumMscPlc_depcc
             obj.AnoPlc_depcc = Me.AnoPlc_depcc

@@ -763,9 +763,9 @@ Public Function GetInfoData() As DepreciacaoMesInfo
 
 Dim recordInfo As DepreciacaoMesInfo = New DepreciacaoMesInfo()
 
-        ' An empty set has both BOF and EOF true, and in that case a new info object with only
-        ' default field values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' With no current row, BOF or EOF is true, and in that case a new info object with
+        ' only default field values is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             
 recordInfo.NumPat_DepMes = Me.NumPat_DepMes
 recordInfo.Ano_DepMes = Me.Ano_DepMes

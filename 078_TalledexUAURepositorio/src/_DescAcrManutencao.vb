@@ -1787,9 +1787,9 @@ Public MustInherit Class _DescAcrManutencao
 
     Public Function GetInfoData() As DescAcrManutencaoInfo
         Dim objInfo As DescAcrManutencaoInfo = New DescAcrManutencaoInfo()
-        ' The condition is Not (EOF AndAlso BOF), so only an empty view returns an Info left at
-        ' its defaults. Any other cursor state copies the current row.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' The condition is Not (EOF OrElse BOF), so a view with no current row returns an Info
+        ' left at its defaults. A current row is copied.
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objInfo.NumSeq_DescAcrMnt = Me.NumSeq_DescAcrMnt
             objInfo.NumMnt_DescAcrMnt = Me.NumMnt_DescAcrMnt
             objInfo.NumPatMnt_DescAcrMnt = Me.NumPatMnt_DescAcrMnt

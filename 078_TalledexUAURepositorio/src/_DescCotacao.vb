@@ -1414,9 +1414,9 @@ Public MustInherit Class _DescCotacao
         Dim objDescCotacaoInfo As DescCotacaoInfo
         objDescCotacaoInfo = New DescCotacaoInfo()
 
-        ' EOF and BOF together mean the recordset has no rows. In that case a blank info
+        ' EOF or BOF means the recordset has no current row. In that case a blank info
         ' object is returned instead of reading fields from a missing row.
-        If Not (MyBase.DefaultView.EOF AndAlso MyBase.DefaultView.BOF) Then
+        If Not (MyBase.DefaultView.EOF OrElse MyBase.DefaultView.BOF) Then
 
             objDescCotacaoInfo.Empresa_DescCot = Me.Empresa_DescCot
             objDescCotacaoInfo.CodForn_DescCot = Me.CodForn_DescCot

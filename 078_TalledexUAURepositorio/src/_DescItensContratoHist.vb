@@ -2473,12 +2473,12 @@ Public MustInherit Class _DescItensContratoHist
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. When EOF and BOF are both set, as on an empty set,
+    ''' Copies the current row into a new Info. When EOF or BOF is set, as with no current row,
     ''' the Info is returned with nothing copied.
     ''' </summary>
     Public Function GetInfoData() As DescItensContratoHistInfo
         Dim objDescItensContratoHistInfo As DescItensContratoHistInfo = New DescItensContratoHistInfo
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objDescItensContratoHistInfo.Empresa_descIHist=Me.Empresa_descIHist
             objDescItensContratoHistInfo.Contrato_descIHist=Me.Contrato_descIHist
             objDescItensContratoHistInfo.NumHist_DescIHist=Me.NumHist_DescIHist

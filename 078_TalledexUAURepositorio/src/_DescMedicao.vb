@@ -1286,14 +1286,14 @@ End Sub
 
 ''' <summary>
 ''' Copies the current row into a new DescMedicaoInfo. Columns that are NULL on the row are
-''' left unset on the info. When the view is at both BOF and EOF, which happens with no
-''' rows, the info is returned with nothing set.
+''' left unset on the info. When the view is at BOF or EOF, which happens with no current
+''' row, the info is returned with nothing set.
 ''' </summary>
 Public Function GetInfoData() As DescMedicaoInfo
 
 Dim objDescMedicaoInfo As New DescMedicaoInfo()
 
-If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 objDescMedicaoInfo.Empresa_DescM= Me.[Empresa_DescM]
 objDescMedicaoInfo.Contrato_DescM= Me.[Contrato_DescM]
 objDescMedicaoInfo.CodMed_DescM= Me.[CodMed_DescM]

@@ -941,9 +941,9 @@ Public MustInherit Class _DescontoCondicionalVinculado
 
             Dim obj As New DescontoCondicionalVinculadoInfo
 
-            ' An empty set (EOF and BOF together) returns a new, unfilled Info instead of reading
-            ' fields.
-            If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+            ' With no current row (EOF or BOF) a new, unfilled Info is returned instead of
+            ' reading fields.
+            If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
                 Return obj
             End If
 

@@ -1837,9 +1837,9 @@ End Class
 
 	Public Function GetInfoData() As DescontoCondicionalVinculadoHistInfo
 		Dim objInfo As New DescontoCondicionalVinculadoHistInfo()
-		' The info is filled unless both EOF and BOF are set, which is the empty-recordset case.
-		' In that case it comes back with every field at its default.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The info is filled unless EOF or BOF is set, where there is no current row. In that
+		' case it comes back with every field at its default.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInfo.Empresa_dcvh = Empresa_dcvh
 			objInfo.Obra_dcvh = Obra_dcvh
 			objInfo.NumVend_dcvh = NumVend_dcvh

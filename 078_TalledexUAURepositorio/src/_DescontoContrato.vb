@@ -1013,10 +1013,10 @@ Public MustInherit Class _DescontoContrato
 
     Public Function GetInfoData() As DescontoContratoInfo
         Dim objInfo As New DescontoContratoInfo()
-        ' Fields are copied unless the cursor is at both BOF and EOF, which in ADO means the
-        ' recordset has no rows. In that case an empty info object comes back with every field
-        ' at its constructor default, and the caller gets no other sign that nothing was read.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' Fields are copied unless the cursor is at BOF or EOF, which in ADO means there is no
+        ' current row. In that case an empty info object comes back with every field at its
+        ' constructor default, and the caller gets no other sign that nothing was read.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Cod_DescCon = Me.Cod_DescCon
             ' A column that is null in the current row is not copied, so the info object keeps
             ' whatever its constructor set for that field. Callers that need to tell null from

@@ -2541,12 +2541,12 @@ Public Class JoinClause
 
 #Region "GetInfoData(): info as object"
     ''' <summary>
-    ''' Copies the current row into a new info object. An info with all defaults is returned only
-    ''' when the cursor is at both BOF and EOF, which is the case for an empty recordset.
+    ''' Copies the current row into a new info object. An info with all defaults is returned when
+    ''' the cursor is at BOF or EOF, which is the case when there is no current row.
     ''' </summary>
     Public Function GetInfoData() As DescontoCustasInfo
         Dim objDescontoCustasInfo As DescontoCustasInfo = New DescontoCustasInfo
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objDescontoCustasInfo.Empresa_Dct = Me.Empresa_Dct
             objDescontoCustasInfo.Obra_Dct = Me.Obra_Dct
             objDescontoCustasInfo.NumVend_Dct = Me.NumVend_Dct

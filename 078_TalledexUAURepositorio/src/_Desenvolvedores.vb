@@ -517,9 +517,9 @@ Public MustInherit Class _Desenvolvedores
     
     Public Function GetInfoData() As DesenvolvedoresInfo
         Dim objInfo As DesenvolvedoresInfo = New DesenvolvedoresInfo()
-        ' This test fails only when EOF and BOF are both true, which means an empty set. In
+        ' This test fails when EOF or BOF is true, which means there is no current row. In
         ' that case a blank DesenvolvedoresInfo is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then              
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then              
             objInfo.NumDes_des = Me.NumDes_des            
             objInfo.Chave_des = Me.Chave_des            
             objInfo.DataCad_des = Me.DataCad_des            

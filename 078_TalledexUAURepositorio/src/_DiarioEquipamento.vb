@@ -2827,9 +2827,9 @@ Public MustInherit Class _DiarioEquipamento
 
 		Dim objDiarioEquipamentoInfo As DiarioEquipamentoInfo = New DiarioEquipamentoInfo
 
-		' This is false only when BOF and EOF are both true, which means the view has no rows. In
-		' that case a fresh, unfilled info is returned instead of an exception.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This is false when BOF or EOF is true, which means the view has no current row. In that
+		' case a fresh, unfilled info is returned instead of an exception.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objDiarioEquipamentoInfo.NumPatEqu_DiaEqu = Me.NumPatEqu_DiaEqu
 			objDiarioEquipamentoInfo.NumSeq_DiaEqu = Me.NumSeq_DiaEqu

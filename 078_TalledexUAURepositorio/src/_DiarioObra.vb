@@ -1338,9 +1338,9 @@ Public MustInherit Class _DiarioObra
 		
 	Public Function GetInfoData() As DiarioObraInfo			
 		Dim objDiarioObraInfo As New DiarioObraInfo()				
-		' The body is skipped only when the cursor is at both BOF and EOF, as on an empty
-		' recordset. In that case an empty info object is returned.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The body is skipped when the cursor is at BOF or EOF, where there is no current
+		' row. In that case an empty info object is returned.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 				objDiarioObraInfo.Obra_dob = Me.Obra_dob
 				objDiarioObraInfo.Empresa_dob = Me.Empresa_dob
 			' Null columns are left unset in the returned object rather than copied.

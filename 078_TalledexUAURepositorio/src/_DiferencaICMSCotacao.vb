@@ -1669,7 +1669,7 @@ MustInherit Public Class _DiferencaICMSCotacao
 
 		' The key and value fields are copied only while the cursor is on a row. Otherwise the
 		' Info comes back freshly constructed.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 			objDiferencaICMSCotacaoInfo.Empresa_dic = Empresa_dic
 

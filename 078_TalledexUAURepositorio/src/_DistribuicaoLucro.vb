@@ -862,10 +862,10 @@ Public MustInherit Class _DistribuicaoLucro
     Public Function GetInfoData() As DistribuicaoLucroInfo
 
         Dim obj As DistribuicaoLucroInfo  = New DistribuicaoLucroInfo()
-        ' EOF and BOF together mean there are no rows. In that case an info object holding only
+        ' EOF or BOF means there is no current row. In that case an info object holding only
         ' type defaults is returned rather than Nothing. Nullable columns are copied only when
         ' they are not null, so a null column leaves the info object's default in place.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             obj.Id_dl = Me.Id_dl
             obj.TipoContrato_dl = Me.TipoContrato_dl
             If IsColumnNull("Empresa_dl") Then

@@ -871,10 +871,9 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCap
     Public Function GetInfoData() As DistribuicaoLucroComposicaoCapInfo
         Dim obj As new DistribuicaoLucroComposicaoCapInfo()
 
-        ' EOF and BOF together mean there is no current row. The object is then returned with
-        ' the values a new DistribuicaoLucroComposicaoCapInfo starts with, and no error is
-        ' raised.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF means there is no current row. The object is then returned with the
+        ' values a new DistribuicaoLucroComposicaoCapInfo starts with, and no error is raised.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
                 obj.Iddlc_dlccp = Me.Iddlc_dlccp
 
                 obj.Cap_dlccp = Me.Cap_dlccp

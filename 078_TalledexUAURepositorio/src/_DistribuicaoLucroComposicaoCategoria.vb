@@ -647,9 +647,9 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCategoria
 	Function GetInfoData() As DistribuicaoLucroComposicaoCategoriaInfo
 
 		Dim inf As New DistribuicaoLucroComposicaoCategoriaInfo()
-		' Default info is returned only when both BOF and EOF are set, which for an ADO recordset
-		' means it holds no rows.
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' Default info is returned when BOF or EOF is set, which for an ADO recordset means there
+		' is no current row.
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			inf.Iddlc_dlcc = Me.Iddlc_dlcc
 			inf.CategMovFin_dlcc = Me.CategMovFin_dlcc
 

@@ -902,9 +902,9 @@ End Class
 
 	Public Function GetInfoData() As DistribuicaoLucroComposicaoObraInfo
         Dim objDistribuicaoLucroComposicaoObraInfo as New DistribuicaoLucroComposicaoObraInfo()
-		' The values are copied unless the view is both at EOF and at BOF, that is, empty. In
-		' that case a blank info object is returned.
-		If(Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' The values are copied unless the view is at EOF or at BOF, that is, with no current
+		' row. In that case a blank info object is returned.
+		If(Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 		    objDistribuicaoLucroComposicaoObraInfo.Iddlc_dlco = Me.Iddlc_dlco
 		    objDistribuicaoLucroComposicaoObraInfo.Empresa_dlco = Me.Empresa_dlco
 		    objDistribuicaoLucroComposicaoObraInfo.Obra_dlco = Me.Obra_dlco

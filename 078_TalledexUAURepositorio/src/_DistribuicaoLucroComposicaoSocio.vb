@@ -803,13 +803,13 @@ Public MustInherit Class _DistribuicaoLucroComposicaoSocio : Inherits SqlClientE
 #End Region
 
     ''' <summary>
-    ''' Copies the current row into a new info object. For an empty recordset, where EOF and BOF
-    ''' are both true, it returns the object with its default values.
+    ''' Copies the current row into a new info object. With no current row, where EOF or BOF is
+    ''' true, it returns the object with its default values.
     ''' </summary>
     Public Function GetInfoData() As DistribuicaoLucroComposicaoSocioInfo
         Dim objDistribuicaoLucroComposicaoSocio As New DistribuicaoLucroComposicaoSocioInfo
 
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
             objDistribuicaoLucroComposicaoSocio.Id_dlcs = Me.Id_dlcs
 

@@ -1371,7 +1371,7 @@ Public MustInherit Class _DistribuicaoLucroGerada
 
 		Dim objDistribuicaoLucroGeradaInfo As DistribuicaoLucroGeradaInfo = New DistribuicaoLucroGeradaInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objDistribuicaoLucroGeradaInfo.Id_dlg = Id_dlg
 			objDistribuicaoLucroGeradaInfo.Iddl_dlg = Iddl_dlg

@@ -3553,13 +3553,13 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocio
 
 #Region "GetInfoData"
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is at both EOF and BOF
+    ''' Copies the current row into a new info object. When the view is at EOF or BOF
     ''' nothing is copied, and the caller gets an info object with no values set.
     ''' </summary>
     Public Function GetInfoData() As DistribuicaoLucroGeradaSocioInfo
 
         Dim objInfo As DistribuicaoLucroGeradaSocioInfo = New DistribuicaoLucroGeradaSocioInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' The key is copied without a null check, since it is the identity column.
             objInfo.Id_dlgs = Me.Id_dlgs
 

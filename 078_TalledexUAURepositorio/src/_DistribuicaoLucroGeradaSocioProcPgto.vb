@@ -582,9 +582,9 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocioProcPgto
     Public Function GetInfoData() As DistribuicaoLucroGeradaSocioProcPgtoInfo
         Dim Info As New DistribuicaoLucroGeradaSocioProcPgtoInfo
 
-        ' On an empty set, where BOF and EOF are both true, the fields are not read and a new
+        ' With no current row, where BOF or EOF is true, the fields are not read and a new
         ' Info with its default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             Info.Id_dlgsp = Me.Id_dlgsp
             Info.Empresa_dlgsp = Me.Empresa_dlgsp
             Info.Obra_dlgsp = Me.Obra_dlgsp

@@ -716,9 +716,9 @@ Public Function GetInfoData() As DistribuicaoLucroGeradaSocioTransfBcoInfo
 
   Dim objDistribuicaoLucroGeradaSocioTransfBcoInfo As New DistribuicaoLucroGeradaSocioTransfBcoInfo
 
-  ' The copy is skipped only when the view is empty, with BOF and EOF both true. In that case
+  ' The copy is skipped when the view has no current row, with BOF or EOF true. In that case
   ' the returned object keeps its default field values.
-  If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then 
+  If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then 
 	objDistribuicaoLucroGeradaSocioTransfBcoInfo.Id_dlgst = Me.Id_dlgst
 	objDistribuicaoLucroGeradaSocioTransfBcoInfo.EmpresaTb_dlgst = Me.EmpresaTb_dlgst
 	objDistribuicaoLucroGeradaSocioTransfBcoInfo.NumDocTb_dlgst = Me.NumDocTb_dlgst

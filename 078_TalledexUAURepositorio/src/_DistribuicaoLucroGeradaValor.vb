@@ -1168,9 +1168,9 @@ Public MustInherit Class _DistribuicaoLucroGeradaValor
 	Public Function GetInfoData() As DistribuicaoLucroGeradaValorInfo
 		Dim objDistribuicaoLucroGeradaValorInfo As DistribuicaoLucroGeradaValorInfo = New DistribuicaoLucroGeradaValorInfo
 				
-		' The fields are copied unless the recordset is at both BOF and EOF, which is the case for
-		' an empty set. In that case an info object with no values set is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The fields are copied unless the recordset is at BOF or EOF, which is the case when
+		' there is no current row. In that case an info object with no values set is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
 			objDistribuicaoLucroGeradaValorInfo.Id_dlgv = Me.Id_dlgv
 

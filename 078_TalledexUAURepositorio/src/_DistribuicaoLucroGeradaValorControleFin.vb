@@ -688,12 +688,12 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorControleFin
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. Only an empty recordset (EOF and BOF both
-	''' true) returns an object with no fields assigned.
+	''' Copies the current row into a new info object. Only a recordset with no current row (EOF
+	''' or BOF true) returns an object with no fields assigned.
 	''' </summary>
 	Public Function GetInfoData() As DistribuicaoLucroGeradaValorControleFinInfo
 		Dim objInfo As New DistribuicaoLucroGeradaValorControleFinInfo()
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Id_dlgvc = Me.Id_dlgvc
 			' When this column is NULL, the info property is left unassigned, so the object
 			' keeps its own NULL state for it.

@@ -1389,9 +1389,9 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorDespSocio
 
         Dim objDistribuicaoLucroGeradaValorDespSocioInfo as DistribuicaoLucroGeradaValorDespSocioInfo = New DistribuicaoLucroGeradaValorDespSocioInfo()
 	    
-	    ' Fields are read only when the set is not empty, meaning EOF and BOF are not both true.
-	    ' An empty set returns an info object with no fields assigned.
-	    if (not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)) then
+	    ' Fields are read only when there is a current row, meaning neither EOF nor BOF is true.
+	    ' Otherwise an info object with no fields assigned is returned.
+	    if (not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)) then
 	    
 	        objDistribuicaoLucroGeradaValorDespSocioInfo.Id_dlgvd = Me.Id_dlgvd
 	        objDistribuicaoLucroGeradaValorDespSocioInfo.Iddlgv_dlgvd = Me.Iddlgv_dlgvd

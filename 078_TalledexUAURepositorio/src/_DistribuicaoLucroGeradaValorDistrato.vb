@@ -1786,9 +1786,9 @@ End Class
 	Public Function GetInfoData() As DistribuicaoLucroGeradaValorDistratoInfo
 
 		Dim objDistribuicaoLucroGeradaValorDistratoInfo As New DistribuicaoLucroGeradaValorDistratoInfo()
-		' Only an empty rowset, where BOF and EOF are both true, returns an info with no
-		' values copied.
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' Only a rowset with no current row, where BOF or EOF is true, returns an info
+		' with no values copied.
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
 		objDistribuicaoLucroGeradaValorDistratoInfo.Id_dlgvd = Me.Id_dlgvd
 		' When the column is null, the info's Iddlgv_dlgvd keeps its default value. The same

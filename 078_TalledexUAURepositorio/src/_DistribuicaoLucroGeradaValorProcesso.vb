@@ -1640,9 +1640,9 @@ Public Sub Delete(Id_dlgvp As Int32)
 
    Public Function GetInfoData() As DistribuicaoLucroGeradaValorProcessoInfo
    Dim objDistribuicaoLucroGeradaValorProcessoInfo As New DistribuicaoLucroGeradaValorProcessoInfo
-       ' This is False only when EOF and BOF both hold, i.e. nothing is loaded. In that case a
-       ' default info is returned.
-       If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+       ' This is False when EOF or BOF holds, i.e. no row is current. In that case a default
+       ' info is returned.
+       If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
            objDistribuicaoLucroGeradaValorProcessoInfo.Id_dlgvp = Me.Id_dlgvp
            ' When Iddlgv_dlgvp is NULL, the info's value is left unset.
            If Me.IsColumnNull(ColumnNames.Iddlgv_dlgvp) Then

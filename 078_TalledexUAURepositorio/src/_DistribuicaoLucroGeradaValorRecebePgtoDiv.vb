@@ -1610,11 +1610,9 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorRecebePgtoDiv
 
 		Dim objInfo As DistribuicaoLucroGeradaValorRecebePgtoDivInfo = New DistribuicaoLucroGeradaValorRecebePgtoDivInfo()
 
-		' The guard fails only when the cursor is at both BOF and EOF, which is the case for an
-		' empty recordset. Then an Info holding default values is returned instead of raising an
-		' error. On a non-empty set positioned past the last row, BOF is False, so the getters
-		' still run.
-		If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then
+		' The guard fails when the cursor is at BOF or EOF, which is the case when there is no
+		' current row. Then an Info holding default values is returned instead of raising an error.
+		If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
 			objInfo.Id_dlgvr = Me.Id_dlgvr
 
 			' Only Iddlgv_dlgvr and Empresa_dlgvr are tested for null. For those two, a null

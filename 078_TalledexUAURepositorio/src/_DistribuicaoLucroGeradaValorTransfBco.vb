@@ -2034,9 +2034,9 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorTransfBco
 
         Dim objInfo As New DistribuicaoLucroGeradaValorTransfBcoInfo()
 
-        ' EOF and BOF both true means the recordset has no rows. A blank info object is
+        ' EOF or BOF true means the recordset has no current row. A blank info object is
         ' returned then instead of reading from a missing row.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objInfo
         Else
             ' Reads the row under the cursor only; callers position it first, for example with

@@ -1207,9 +1207,9 @@ Public MustInherit Class _Divulgacao
     
     Public Function GetInfoData() As DivulgacaoInfo
         Dim objInfo As DivulgacaoInfo =  New DivulgacaoInfo()
-        ' The fields are copied unless the view is both BOF and EOF, that is, empty. An empty view
-        ' returns a new DivulgacaoInfo with its default values.
-        If Not me.DefaultView.EOF OrElse Not me.DefaultView.BOF Then
+        ' The fields are copied unless the view is at BOF or EOF, that is, with no current row.
+        ' Then a new DivulgacaoInfo with its default values is returned.
+        If Not me.DefaultView.EOF AndAlso Not me.DefaultView.BOF Then
             objInfo.Cod_dvg = Cod_dvg
             objInfo.Descr_dvg = Descr_dvg
             objInfo.Login_dvg = Login_dvg

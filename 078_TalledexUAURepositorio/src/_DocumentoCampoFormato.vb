@@ -1372,9 +1372,9 @@ Public MustInherit Class _DocumentoCampoFormato
 	Public Function GetInfoData() As DocumentoCampoFormatoInfo
 		Dim objDocumentoCampoFormatoInfo = New DocumentoCampoFormatoInfo()
 
-		' The Info is filled unless the view is at both BOF and EOF, which is the state of an
-		' empty set. In that case all its members keep their defaults.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The Info is filled unless the view is at BOF or EOF, which is the state with no
+		' current row. In that case all its members keep their defaults.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objDocumentoCampoFormatoInfo.NumEtc_dcf = Me.NumEtc_dcf
 			objDocumentoCampoFormatoInfo.NumCons_dcf = Me.NumCons_dcf
 			objDocumentoCampoFormatoInfo.NumEcg_dcf = Me.NumEcg_dcf

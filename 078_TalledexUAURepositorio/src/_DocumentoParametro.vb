@@ -2255,10 +2255,10 @@ Public MustInherit Class _DocumentoParametro
     Public Function GetInfoData() As DocumentoParametroInfo
         Dim objDocumentoParametroInfo As DocumentoParametroInfo = New DocumentoParametroInfo
         With objDocumentoParametroInfo
-            ' BOF and EOF both true means the recordset holds no rows. In that case nothing is
+            ' BOF or EOF true means the recordset has no current row. In that case nothing is
             ' read, and the returned object keeps the values a new DocumentoParametroInfo
             ' starts with instead of failing on the field reads.
-            If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+            If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
                 .NumEtc_dpr = Me.NumEtc_dpr
                 .Parametro_dpr = Me.Parametro_dpr
                 .NumCons_dpr = Me.NumCons_dpr

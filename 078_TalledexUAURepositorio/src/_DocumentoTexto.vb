@@ -1268,9 +1268,9 @@ Public MustInherit Class _DocumentoTexto
 
 		Dim objDocumentoTextoInfo As DocumentoTextoInfo = New DocumentoTextoInfo()
 
-		' A record is copied only when the recordset is not empty. When EOF and BOF are both set,
-		' the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' A record is copied only when there is a current row. When EOF or BOF is set, the
+		' returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objDocumentoTextoInfo.NumEtc_dtx = Me.NumEtc_dtx
 			objDocumentoTextoInfo.NumCons_dtx = Me.NumCons_dtx
 			objDocumentoTextoInfo.NumEcg_dtx = Me.NumEcg_dtx

@@ -1586,10 +1586,9 @@ Public MustInherit Class _EPIAmbTrabalho
 
 	Public Function GetInfoData() As EPIAmbTrabalhoInfo
 		Dim objEPIAmbTrabalhoInfo As EPIAmbTrabalhoInfo = new EPIAmbTrabalhoInfo()
-		' The test fails only when the view is at BOF and EOF at once, which in ADO means it
-		' holds no rows. In that case the new object is returned without any column copied
-		' into it.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The test fails when the view is at BOF or EOF, which in ADO means there is no current
+		' row. In that case the new object is returned without any column copied into it.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			objEPIAmbTrabalhoInfo.CodAmbTr_epiAmbTrab	=	CodAmbTr_epiAmbTrab
 			objEPIAmbTrabalhoInfo.CodTes_epiAmbTrab	=	CodTes_epiAmbTrab

@@ -959,14 +959,13 @@ Public MustInherit Class _Edificio
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new EdificioInfo. The block is skipped only when EOF and
-	''' BOF are both set, which in ADO means the rowset is empty, and the returned object then
-	''' keeps its default values. For a null column the matching info property is left
-	''' unassigned.
+	''' Copies the current row into a new EdificioInfo. The block is skipped when EOF or BOF
+	''' is set, which in ADO means there is no current row, and the returned object then keeps
+	''' its default values. For a null column the matching info property is left unassigned.
 	''' </summary>
 	Public Function GetInfoData() As EdificioInfo
 		Dim infoData As EdificioInfo = New EdificioInfo
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			infoData.Num_edf = Me.Num_edf
 			infoData.Desc_edf = Me.Desc_edf
 			infoData.UsrCad_edf = Me.UsrCad_edf

@@ -1985,15 +1985,14 @@ Public MustInherit Class _EficaciaTr
     End Sub	
 
 	''' <summary>
-	''' Copies the current row into a new EficaciaTrInfo. When the row set is empty, the DTO comes
-	''' back with all its values untouched.
+	''' Copies the current row into a new EficaciaTrInfo. When there is no current row, the DTO
+	''' comes back with all its values untouched.
 	''' </summary>
 	Public Function GetInfoData() As EficaciaTrInfo
 		Dim objEficaciaTrInfo As New EficaciaTrInfo
 
-		' The block is skipped only when EOF and BOF are both true, which is the case of an empty
-		' recordset. A cursor at only one end still enters the block.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The block is skipped when EOF or BOF is true, which is the case when there is no current row.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 				' The key columns are copied without a null check, as in AddNew.
 				objEficaciaTrInfo.Empresa_Efic = Me.Empresa_Efic 
 				

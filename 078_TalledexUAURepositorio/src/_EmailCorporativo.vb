@@ -1133,13 +1133,13 @@ Public MustInherit Class _EmailCorporativo
 
 	
 	''' <summary>
-	''' Copies the current row into a new EmailCorporativoInfo. On an empty view (EOF and BOF both
+	''' Copies the current row into a new EmailCorporativoInfo. With no current row (EOF or BOF
 	''' true) the object comes back with its default values.
 	''' </summary>
 	Public Function GetInfoData() As EmailCorporativoInfo
 		Dim objEmailCorporativoInfo As New EmailCorporativoInfo()
 
-		If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+		If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
 
     		objEmailCorporativoInfo.EmailRemetente_EmailCorp = EmailRemetente_EmailCorp
     		objEmailCorporativoInfo.ServidorSMTP_EmailCorp = ServidorSMTP_EmailCorp

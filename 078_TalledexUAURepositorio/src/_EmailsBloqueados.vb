@@ -991,7 +991,7 @@ Public MustInherit Class _EmailsBloqueados
         '
         ' Somente carrega os dados, se tiver registro no banco de dados.
         '
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEmailsBloqueadosInfo.Num_emb = Me.Num_emb
             If Me.IsColumnNull(ColumnNames.Email_emb) Then
                 SetColumnNull(ColumnNames.Email_emb)

@@ -559,14 +559,14 @@ ByVal Empresa_EncTri As Int16, ByVal NumEnc_EncTri As Int32, ByVal NumTri_EncTri
     End Sub
 
     ''' <summary>
-    ''' Returns the current row's key as an info object. When BOF and EOF are both true the set
-    ''' is empty, and the object comes back with default field values.
+    ''' Returns the current row's key as an info object. When BOF or EOF is true there is no
+    ''' current row, and the object comes back with default field values.
     ''' </summary>
     Public Function GetInfoData() As EmpEncTributoInfo
 
         Dim objInfo As New EmpEncTributoInfo
 
-        If MyBase.DefaultView.EOF AndAlso MyBase.DefaultView.BOF Then
+        If MyBase.DefaultView.EOF OrElse MyBase.DefaultView.BOF Then
             Return objInfo
         End If
         objInfo.Empresa_EncTri = Empresa_EncTri

@@ -267,14 +267,14 @@ Partial Public MustInherit Class _EmpFiscal
     End Sub
 
     ''' <summary>
-    ''' Builds an info from the current row of the recordset. When the recordset has no rows, a new
-    ''' info is returned with every property left at its default.
+    ''' Builds an info from the current row of the recordset. When the recordset has no current
+    ''' row, a new info is returned with every property left at its default.
     ''' </summary>
     Public Function GetInfoData() As EmpFiscalInfo
         Dim theInfoClass As New EmpFiscalInfo
 
-        ' BOF and EOF are both true only when the recordset has no rows.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' BOF or EOF is true when the recordset has no current row.
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             theInfoClass.Empresa_efisc = Empresa_efisc
             ' A null column leaves the matching info property unassigned. The literal column names
             ' here must stay equal to those in EmpFiscalColumnNames.

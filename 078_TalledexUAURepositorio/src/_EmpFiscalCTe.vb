@@ -994,9 +994,9 @@ Public MustInherit Class _EmpFiscalCTe
     
         Dim objEmpFiscalCTe As EmpFiscalCTeInfo = new EmpFiscalCTeInfo()
 
-        ' The fields are copied unless EOF and BOF are both true, which ADO reports for an empty
-        ' recordset. In that case an info object with default values is returned.
-        If not Me.DefaultView.EOF OrElse not Me.DefaultView.BOF Then
+        ' The fields are copied unless EOF or BOF is true, which ADO reports when there is no
+        ' current row. In that case an info object with default values is returned.
+        If not Me.DefaultView.EOF AndAlso not Me.DefaultView.BOF Then
             objEmpFiscalCTe.Empresa_ecte=Empresa_ecte			
             objEmpFiscalCTe.NumeroNSU_ecte=NumeroNSU_ecte			
             objEmpFiscalCTe.ChaveCTe_ecte=ChaveCTe_ecte			

@@ -786,9 +786,9 @@ Public MustInherit Class _EmpFiscalICMS
 
 	Public Function GetInfoData() As EmpFiscalICMSInfo
 		Dim objEmpFiscalICMSInfo As New EmpFiscalICMSInfo()
-		' Fields are copied unless the recordset is at both BOF and EOF, which ADO reports for a
-		' set with no rows. In that case an Info with default values is returned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' Fields are copied unless the recordset is at BOF or EOF, which ADO reports when there
+		' is no current row. In that case an Info with default values is returned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objEmpFiscalICMSInfo.Empresa_efisc = Me.Empresa_efisc
 			objEmpFiscalICMSInfo.Data_efisc = Me.Data_efisc
 			objEmpFiscalICMSInfo.ContribuinteICMS_efisc = Me.ContribuinteICMS_efisc

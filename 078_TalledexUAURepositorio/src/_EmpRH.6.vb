@@ -458,9 +458,9 @@ Partial Public MustInherit Class _EmpRH
         ' Created before the record check so that the method never returns Nothing, even when
         ' there is no record to copy.
         Dim o As New EmpRHInfo
-        ' The copy is skipped only when BOF and EOF are both true, which ADO reports for an
-        ' empty recordset. The caller then gets an EmpRHInfo with every field at its default.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when BOF or EOF is true, which ADO reports when there is no
+        ' current row. The caller then gets an EmpRHInfo with every field at its default.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Copied with no IsColumnNull test, unlike the nullable columns that follow.
             o.Empresa_erh = Empresa_erh
             ' The string passed to IsColumnNull and SetColumnNull must match the column name

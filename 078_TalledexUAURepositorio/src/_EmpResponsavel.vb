@@ -1446,9 +1446,9 @@ cmd)
 
         Dim objInfo As EmpResponsavelInfo
         objInfo = New EmpResponsavelInfo
-        ' When the set is empty, both EOF and BOF are true. In that case the returned info keeps
+        ' When there is no current row, EOF or BOF is true. In that case the returned info keeps
         ' its default values instead of reading fields.
-        If (Not (Me.DefaultView.EOF And Me.DefaultView.BOF)) Then
+        If (Not (Me.DefaultView.EOF Or Me.DefaultView.BOF)) Then
             objInfo.Empresa_epr = Me.Empresa_epr
             objInfo.CodPes_epr = Me.CodPes_epr
             ' A null CodCargo_epr is not copied, so objInfo.CodCargo_epr keeps its default value.

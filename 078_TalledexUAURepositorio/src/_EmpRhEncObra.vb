@@ -2952,12 +2952,12 @@ Public MustInherit Class _EmpRhEncObra
 	End Sub
 	
 	''' <summary>
-	''' Copies the current row into a new info. The test is false only when EOF and BOF both hold,
-	''' that is, on an empty view; then the info comes back with all defaults.
+	''' Copies the current row into a new info. The test is false when EOF or BOF holds, that is,
+	''' with no current row; then the info comes back with all defaults.
 	''' </summary>
 	Public Function GetInfoData() As EmpRhEncObraInfo
 		Dim objEmpRhEncObraInfo As New EmpRhEncObraInfo()
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objEmpRhEncObraInfo.Num_Enc = Me.Num_Enc
 			objEmpRhEncObraInfo.EmpProcLot_Enc = Me.EmpProcLot_Enc
 			objEmpRhEncObraInfo.ObraProcLot_Enc = Me.ObraProcLot_Enc

@@ -380,14 +380,13 @@ Partial Public MustInherit Class _EmpresaESocial
     End Sub
 
     ''' <summary>
-    ''' Builds a data object from the current row. EOF and BOF are both true only on an empty
-    ''' recordset. In that case the object comes back with just its constructor defaults, never
-    ''' Nothing.
+    ''' Builds a data object from the current row. EOF or BOF is true when there is no current
+    ''' row. In that case the object comes back with just its constructor defaults, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As EmpresaESocialInfo
         Dim objEmpresaESocialInfo As New EmpresaESocialInfo()
 
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             objEmpresaESocialInfo.Empresa_empes = Empresa_empes
             ' For a NULL column the info field is left unset, so it keeps its default.
             ' SetColumnNull only marks the already-null column again on the current row. These

@@ -830,9 +830,9 @@ Public MustInherit Class _EmpresaProcContabilProUAU
     End Sub
     Public Function GetInfoData() As EmpresaProcContabilProUAUInfo
         Dim objInfo As New EmpresaProcContabilProUAUInfo()
-        ' The fields are copied unless the view is both EOF and BOF, which is an empty recordset.
+        ' The fields are copied unless the view is at EOF or BOF, where there is no current row.
         ' In that case a new info object with default values is returned, never Nothing.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Empresa_epcpu = Empresa_epcpu
             objInfo.Ano_epcpu = Ano_epcpu
             objInfo.MesInicial_epcpu = MesInicial_epcpu

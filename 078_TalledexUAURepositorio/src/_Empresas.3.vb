@@ -300,13 +300,13 @@ Partial Public MustInherit Class _Empresas
 #Region " Métodos "
 
     ''' <summary>
-    ''' Copies the current row into a new EmpresasInfo. The copy is skipped only when the view
-    ''' is at both BOF and EOF, which for an ADO recordset means it has no rows. In that case
+    ''' Copies the current row into a new EmpresasInfo. The copy is skipped when the view is
+    ''' at BOF or EOF, which for an ADO recordset means it has no current row. In that case
     ''' the returned object is a blank EmpresasInfo, not Nothing.
     ''' </summary>
     Public Function GetInfoData() As EmpresasInfo
         Dim objEmpresasInfo As New EmpresasInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Codigo_emp, CGC_emp, IE_emp, CEP_emp, RedIcms_emp, IpiIsenta_emp, AtInat_emp and
             ' TipoInsc_emp are read without a null check, as in AddNew. Every other column
             ' goes through the null test below.

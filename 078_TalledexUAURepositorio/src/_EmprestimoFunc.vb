@@ -2894,10 +2894,9 @@ Public MustInherit Class _EmprestimoFunc
 	Public Function GetInfoData() As EmprestimoFuncInfo
 		Dim objEmprestimoFuncInfo As New EmprestimoFuncInfo
 
-		' Fields are copied unless EOF and BOF are both true, which ADO reports for an empty
-		' recordset. With no rows, the returned Info keeps all the values a new Info starts
-		' with.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless EOF or BOF is true, which ADO reports when there is no current
+		' row. With no current row, the returned Info keeps all the values a new Info starts with.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objEmprestimoFuncInfo.Num_timo = Me.Num_timo
 			objEmprestimoFuncInfo.NumCapRH_timo = Me.NumCapRH_timo
 			objEmprestimoFuncInfo.CodProvDesc_timo = Me.CodProvDesc_timo

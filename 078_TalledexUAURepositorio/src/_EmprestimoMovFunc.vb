@@ -1089,12 +1089,12 @@ Public MustInherit Class _EmprestimoMovFunc
     End Sub
 
     ''' <summary>
-    ''' Always returns a new info object. When the view is at both BOF and EOF, the defaults are
-    ''' left as they are.
+    ''' Always returns a new info object. When the view is at BOF or EOF, the defaults are left
+    ''' as they are.
     ''' </summary>
     Public Function GetInfoData() As EmprestimoMovFuncInfo
         Dim Info As New EmprestimoMovFuncInfo()
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             Info.NumEmprestimo_EmpFunc = Me.NumEmprestimo_EmpFunc
             Info.NumCapRH_EmpFunc = Me.NumCapRH_EmpFunc
             Info.CodProvDesc_EmpFunc = Me.CodProvDesc_EmpFunc

@@ -4053,7 +4053,7 @@ Public MustInherit Class _EntSaiEmpAplic
 	Public Function GetInfoData() As EntSaiEmpAplicInfo
 		
 		Dim obj as New EntSaiEmpAplicInfo()
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' The five key columns and DataCad_es, LancManual_es, PossuiLink_es and
 			' TipoControle_es are copied without a null check, as in AddNew.
 			obj.Empresa_es = Me.Empresa_es

@@ -538,12 +538,12 @@ Public MustInherit Class _EntSaiEmpAplicDadosProcParam
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new record. Fields are left at their default values only when
-    ''' the cursor is at both EOF and BOF, which happens for an empty set.
+    ''' Copies the current row into a new record. Fields are left at their default values when the
+    ''' cursor is at EOF or BOF, which happens when there is no current row.
     ''' </summary>
     Public Function GetInfoData() As EntSaiEmpAplicDadosProcParamInfo
         Dim objInfo As New EntSaiEmpAplicDadosProcParamInfo()
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Empresa_esdpp = Me.Empresa_esdpp
             objInfo.Banco_esdpp = Me.Banco_esdpp
             objInfo.Conta_esdpp = Me.Conta_esdpp

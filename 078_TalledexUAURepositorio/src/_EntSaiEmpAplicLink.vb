@@ -717,9 +717,9 @@ Public MustInherit Class _EntSaiEmpAplicLink
 
             Dim objEntSaiEmpAplicLinkInfo As New EntSaiEmpAplicLinkInfo()
 
-            ' The check uses AndAlso, so only an empty recordset (EOF and BOF both true) skips the
-            ' copy. In that case an Info object with no values copied is returned.
-            If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+            ' The check uses OrElse, so any position with no current row (EOF or BOF true) skips
+            ' the copy. In that case an Info object with no values copied is returned.
+            If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
                     objEntSaiEmpAplicLinkInfo.EmpresaLink_esl = Me.EmpresaLink_esl
                     objEntSaiEmpAplicLinkInfo.BancoLink_esl = Me.BancoLink_esl
                     objEntSaiEmpAplicLinkInfo.ContaLink_esl = Me.ContaLink_esl

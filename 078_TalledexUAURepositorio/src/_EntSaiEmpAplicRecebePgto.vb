@@ -825,14 +825,13 @@ Public MustInherit Class _EntSaiEmpAplicRecebePgto
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The test fails only when the view is at
-    ''' both BOF and EOF, which is the empty case. The returned object then keeps its default
-    ''' values.
+    ''' Copies the current row into a new info object. The test fails when the view is at BOF or
+    ''' EOF, where there is no current row. The returned object then keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As EntSaiEmpAplicRecebePgtoInfo
 
         Dim objEntSaiEmpAplicRecebePgtoInfo As New EntSaiEmpAplicRecebePgtoInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEntSaiEmpAplicRecebePgtoInfo.Empresa_esrp = Me.Empresa_esrp
             objEntSaiEmpAplicRecebePgtoInfo.Banco_esrp = Me.Banco_esrp
             objEntSaiEmpAplicRecebePgtoInfo.Conta_esrp = Me.Conta_esrp

@@ -1255,9 +1255,9 @@ Dim objEntidadeEducativa as New EntidadeEducativa
         
      Dim objEntidadeEducativaInfo As EntidadeEducativaInfo = new EntidadeEducativaInfo()
       
-        ' The recordset has no rows only when both EOF and BOF are set. In that case an empty
-        ' info object is returned with no fields copied.
-        If(Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' The recordset has no current row when EOF or BOF is set. In that case an empty info
+        ' object is returned with no fields copied.
+        If(Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
                           objEntidadeEducativaInfo.CodPes_educ = Me.CodPes_educ
                           objEntidadeEducativaInfo.DataAlt_educ = Me.DataAlt_educ
                           objEntidadeEducativaInfo.UsrAlt_educ = Me.UsrAlt_educ

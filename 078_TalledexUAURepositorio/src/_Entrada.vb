@@ -2063,7 +2063,7 @@ End Property
         Dim item As EntradaInfo = New EntradaInfo
 
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             item.Empresa_ent = Empresa_ent
             item.NumEnt_ent = NumEnt_ent
             item.Obra_ent = Obra_ent

@@ -1558,9 +1558,9 @@ Public MustInherit Class _Entrega
 
     Public Function GetInfoData() As EntregaInfo
         Dim objInfo As EntregaInfo = New EntregaInfo
-        ' This is false only when the cursor is at both BOF and EOF, as on an empty recordset. In
-        ' that case a blank EntregaInfo is returned with no fields set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the cursor is at BOF or EOF, where there is no current row. In that
+        ' case a blank EntregaInfo is returned with no fields set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Empresa_ent = Empresa_ent
             objInfo.NumCot_ent = NumCot_ent
             objInfo.CondPag_ent = CondPag_ent

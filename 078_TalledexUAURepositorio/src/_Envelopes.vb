@@ -1859,13 +1859,13 @@ Public MustInherit Class _Envelopes
         End Try
     End Sub	
     ''' <summary>
-    ''' Copies the current row into a new info object. The copy is skipped only when the view is at
-    ''' both BOF and EOF, as with no rows, and then an info with default values is returned.
+    ''' Copies the current row into a new info object. The copy is skipped when the view is at BOF
+    ''' or EOF, with no current row, and then an info with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As EnvelopesInfo
 	
         Dim objEnvelopesInfo As EnvelopesInfo = New EnvelopesInfo	
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF)
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF)
 		             
             objEnvelopesInfo.Num_env = Me.Num_env
             objEnvelopesInfo.NumInt_env = Me.NumInt_env

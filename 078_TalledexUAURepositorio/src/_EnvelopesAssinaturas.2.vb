@@ -181,9 +181,9 @@ Partial Public MustInherit Class _EnvelopesAssinaturas
 
         Dim info As EnvelopesAssinaturasInfo = New EnvelopesAssinaturasInfo
 
-        ' EOF and BOF are both true only on an empty recordset. In that case the info keeps
-        ' its default values.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row. In that case the info keeps its
+        ' default values.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             info.Num_enva = Me.Num_enva
             info.NumEnvd_enva = Me.NumEnvd_enva
             info.Email_enva = Me.Email_enva

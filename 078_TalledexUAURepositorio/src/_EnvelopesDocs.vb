@@ -1312,9 +1312,9 @@ Public MustInherit Class _EnvelopesDocs
 
         objEnvelopesDocsInfo = New EnvelopesDocsInfo()
 
-        ' The block is skipped only when both EOF and BOF are set, which means no rows are loaded.
-        ' In that case the returned object keeps its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block is skipped when EOF or BOF is set, which means no row is current. In that case
+        ' the returned object keeps its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEnvelopesDocsInfo.Num_envd = Num_envd
             objEnvelopesDocsInfo.NumEnv_envd = NumEnv_envd
             objEnvelopesDocsInfo.Nome_envd = Nome_envd

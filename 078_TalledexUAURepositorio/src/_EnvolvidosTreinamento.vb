@@ -1196,9 +1196,9 @@ End Class
 	Public Function GetInfoData() As EnvolvidosTreinamentoInfo
 		Dim objEnvolvidosTreinamentoInfo As New EnvolvidosTreinamentoInfo()
 
-		' The copy is skipped only when EOF and BOF are both set, which ADO reports for an empty
-		' recordset. An empty set returns an Info with no fields assigned.
-		If DefaultView.EOF = false OrElse DefaultView.BOF = false Then
+		' The copy is skipped when EOF or BOF is set, which ADO reports when there is no current
+		' row. Then an Info with no fields assigned is returned.
+		If DefaultView.EOF = false AndAlso DefaultView.BOF = false Then
 			objEnvolvidosTreinamentoInfo.Numero_Treina = Me.Numero_Treina
 			objEnvolvidosTreinamentoInfo.CodigoPes_Treina = Me.CodigoPes_Treina
 			' When a nullable column is NULL, the Info's matching field is left unassigned.

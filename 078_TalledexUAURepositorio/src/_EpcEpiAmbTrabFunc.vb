@@ -2601,14 +2601,14 @@ Public MustInherit Class _EpcEpiAmbTrabFunc
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. An empty row set, where both BOF and EOF are
-    ''' true, returns an info object with default values and never Nothing.
+    ''' Copies the current row into a new info object. With no current row, where BOF or EOF is
+    ''' true, it returns an info object with default values and never Nothing.
     ''' </summary>
     Public Function GetInfoData() As EpcEpiAmbTrabFuncInfo
 
         Dim objEpcEpiAmbTrabFuncInfo As New EpcEpiAmbTrabFuncInfo
 
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objEpcEpiAmbTrabFuncInfo
         End If
 

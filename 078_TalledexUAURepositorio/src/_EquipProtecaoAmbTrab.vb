@@ -1757,14 +1757,14 @@ Public MustInherit Class _EquipProtecaoAmbTrab
 	End Sub
 	
 	''' <summary>
-	''' Returns an object with default values only when the view is both BOF and EOF, which is
-	''' the case for an empty row set. Otherwise it copies every column of the current row.
+	''' Returns an object with default values when the view is at BOF or EOF, which is the
+	''' case with no current row. Otherwise it copies every column of the current row.
 	''' </summary>
 	Public Function GetInfoData() As EquipProtecaoAmbTrabInfo
 
 		Dim objInfo As new EquipProtecaoAmbTrabInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objInfo.CodAmbTr_epa = Me.CodAmbTr_epa
 			objInfo.CodTes_epa = Me.CodTes_epa

@@ -782,14 +782,14 @@ Public MustInherit Class _Equipamento
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The OrElse test skips copying only when
-    ''' the view is at both BOF and EOF, which is an empty set; the caller then gets an info
+    ''' Copies the current row into a new info object. The AndAlso test skips copying when the
+    ''' view is at BOF or EOF, where there is no current row; the caller then gets an info
     ''' object with default values. A null column leaves the matching info field unset.
     ''' </summary>
     Public Function GetInfoData() As EquipamentoInfo
         Dim objEquipamento = New EquipamentoInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEquipamento.NumPat_Equ = Me.NumPat_Equ
             objEquipamento.TipoControle_Equ = Me.TipoControle_Equ
             If MyBase.IsColumnNull(ColumnNames.DataAlt_Equ) Then

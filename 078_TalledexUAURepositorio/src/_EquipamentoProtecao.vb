@@ -1573,9 +1573,9 @@ Public MustInherit Class _EquipamentoProtecao
 
         Dim objEquipamentoProtecaoInfo As EquipamentoProtecaoInfo = New EquipamentoProtecaoInfo()
 
-        ' The test fails only when the view is both BOF and EOF, that is, when it has no rows.
+        ' The test fails when the view is at BOF or EOF, that is, when it has no current row.
         ' In that case the info comes back with none of its properties assigned.
-        If (Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF) Then
+        If (Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF) Then
 
             objEquipamentoProtecaoInfo.CodEqiProtec_ep = Me.CodEqiProtec_ep
 

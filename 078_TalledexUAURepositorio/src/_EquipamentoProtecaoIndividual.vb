@@ -1472,9 +1472,9 @@ Public MustInherit Class _EquipamentoProtecaoIndividual
 
         Dim objEquipamentoProtecaoIndividualInfo As EquipamentoProtecaoIndividualInfo = New EquipamentoProtecaoIndividualInfo
 
-        ' The copy is skipped only when EOF and BOF are both true, which is an empty recordset. An
+        ' The copy is skipped when EOF or BOF is true, which means there is no current row. An
         ' empty info object is then returned.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             
             objEquipamentoProtecaoIndividualInfo.Num_epi = Me.Num_epi
             

@@ -2416,12 +2416,12 @@ Public MustInherit Class _Estabelecimento
 
 
     ''' <summary>
-    ''' Builds an info from the current row. Only an empty recordset, where BOF and EOF are both
-    ''' true, returns an info with no fields set.
+    ''' Builds an info from the current row. Only a recordset with no current row, where BOF or
+    ''' EOF is true, returns an info with no fields set.
     ''' </summary>
     Public Function GetInfoData() As EstabelecimentoInfo
         Dim objEstabelecimentoInfo As EstabelecimentoInfo = New EstabelecimentoInfo
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             ' Num_Est, CodEmp_Est, DataAlt_Est and UsrAlt_Est are read without a null check.
             ' For the other columns, a null leaves the matching info field unset.
             objEstabelecimentoInfo.Num_Est = Num_Est

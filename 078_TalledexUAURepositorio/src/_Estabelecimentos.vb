@@ -1954,9 +1954,9 @@ Public MustInherit Class _Estabelecimentos
 			' row.
 			Dim objEstabelecimentosInfo As New EstabelecimentosInfo
 
-			' The copy is skipped only when the cursor is both at EOF and at BOF, which happens
-			' with no rows. In that case a fresh info object with default values is returned.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' The copy is skipped when the cursor is at EOF or at BOF, which happens with no
+			' current row. In that case a fresh info object with default values is returned.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 	                objEstabelecimentosInfo.Num_est = Me.Num_est
 	                objEstabelecimentosInfo.Conta_est = Me.Conta_est
 	                objEstabelecimentosInfo.Banco_est = Me.Banco_est

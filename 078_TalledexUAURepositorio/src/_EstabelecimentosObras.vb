@@ -1175,9 +1175,9 @@ Public MustInherit Class _EstabelecimentosObras
     Public Function GetInfoData() As EstabelecimentosObrasInfo
         Dim objEstabelecimentosObrasInfo As New EstabelecimentosObrasInfo
 
-        ' EOF and BOF together mean no rows. The caller then gets an info object with default
+        ' EOF or BOF means no current row. The caller then gets an info object with default
         ' values, not an exception.
-        If DefaultView.EOF AndAlso DefaultView.BOF Then
+        If DefaultView.EOF OrElse DefaultView.BOF Then
             Return objEstabelecimentosObrasInfo
         End If
 

@@ -1057,9 +1057,9 @@ Public MustInherit Class _EstadoConservPat
 
         Dim objEstadoConservPatInfo As EstadoConservPatInfo = New EstadoConservPatInfo()
 
-        ' The condition is false only when the cursor is at both BOF and EOF, as on an empty
-        ' recordset. In that case the returned object has no fields set.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The condition is false when the cursor is at BOF or EOF, where there is no current
+        ' row. In that case the returned object has no fields set.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objEstadoConservPatInfo.Cod_EstCons = Me.Cod_EstCons
             objEstadoConservPatInfo.Descricao_EstCons = Me.Descricao_EstCons

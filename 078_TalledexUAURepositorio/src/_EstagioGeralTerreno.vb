@@ -948,9 +948,9 @@ End Sub
 	''' </remarks>
 	Public Function GetInfoData() As EstagioGeralTerrenoInfo
 		Dim info = New EstagioGeralTerrenoInfo()
-		' An empty view has both BOF and EOF set. In that case a new info object with no
-		' values assigned is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' A view with no current row has BOF or EOF set. In that case a new info object
+		' with no values assigned is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			info.Codigo_EstGTerr = Me.Codigo_EstGTerr
 			info.Descricao_EstGTerr = Me.Descricao_EstGTerr
 			info.UsrCad_EstGTerr = Me.UsrCad_EstGTerr

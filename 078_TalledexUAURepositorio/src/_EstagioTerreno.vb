@@ -1561,9 +1561,9 @@ Public MustInherit Class _EstagioTerreno
     ''' </summary>
     Public Function GetInfoData() As EstagioTerrenoInfo
         Dim objEstagioTerrenoInfo As New EstagioTerrenoInfo
-        ' When the view is empty (both EOF and BOF), an info object with nothing filled is
-        ' returned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' When the view has no current row (EOF or BOF), an info object with nothing
+        ' filled is returned.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objEstagioTerrenoInfo.CodTerr_EstTerr = Me.CodTerr_EstTerr
 

@@ -2464,15 +2464,15 @@ Public MustInherit Class _EstoqueTemp
 
 
     ''' <summary>
-    ''' Copies the current row into a new info object. With no rows, that is when the view is at
-    ''' both BOF and EOF, the object keeps its default values.
+    ''' Copies the current row into a new info object. With no current row, that is when the
+    ''' view is at BOF or EOF, the object keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As EstoqueTempInfo
         Dim objTemp As EstoqueTempInfo
         objTemp = New EstoqueTempInfo()                
 
-		' Values are copied unless the view is at both BOF and EOF at once.
-		If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+		' Values are copied unless the view is at BOF or EOF.
+		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 			objTemp.Empresa_tmp = Me.Empresa_tmp
 			objTemp.Obra_tmp = Me.Obra_tmp
 			objTemp.Item_tmp = Me.Item_tmp

@@ -1702,9 +1702,9 @@ Public MustInherit Class _EstruturaAprovacao
   Public Function GetInfoData() As EstruturaAprovacaoInfo
     Dim objEstruturaAprovacaoInfo As New EstruturaAprovacaoInfo()
 
-    ' The condition fails only when both BOF and EOF are set, which is the empty recordset. In
-    ' that case the info object is returned with its defaults.
-    If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+    ' The condition fails when BOF or EOF is set, where there is no current row. In that case
+    ' the info object is returned with its defaults.
+    If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
       objEstruturaAprovacaoInfo.Num_EstAp = Me.Num_EstAp
       objEstruturaAprovacaoInfo.Descricao_EstAp = Me.Descricao_EstAp
       ' For Anexos_EstAp, DataAlt_EstAp and UsrAlt_EstAp a null column is not copied, so the info

@@ -1604,9 +1604,9 @@ Public Class JoinClause
 	
 		Dim info As New EstruturaConsultaGeralInfo
 
-		' When the view is both EOF and BOF (no rows), this block is skipped and an info
-		' object with default values is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' When the view is at EOF or BOF (no current row), this block is skipped and an
+		' info object with default values is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 
 			info.NumEtc_ecg = Me.NumEtc_ecg

@@ -171,9 +171,8 @@ Partial Public Class _EstruturaContrato
     ''' </summary>
     Public Function GetInfoData() As EstruturaContratoInfo
         Dim EstruturaContratoInfoX As New EstruturaContratoInfo
-        ' When the row set is empty, both EOF and BOF are true, and an empty info object is
-        ' returned.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' When there is no current row, EOF or BOF is true, and an empty info object is returned.
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             EstruturaContratoInfoX.Empresa_est = Me.Empresa_est
             EstruturaContratoInfoX.Contrato_est = Me.Contrato_est
             EstruturaContratoInfoX.Item_est = Me.Item_est

@@ -1523,9 +1523,9 @@ Public MustInherit Class _EstruturaContratoHist
 
 	Public Function GetInfoData() As EstruturaContratoHistInfo
 		Dim objInfo As EstruturaContratoHistInfo = New EstruturaContratoHistInfo()
-		' This condition is false only when the cursor is at both BOF and EOF, which is the state
-		' of an empty recordset. In that case an info object with no values copied is returned.
-		If Not DirectCast(Me.DefaultView, RecordsetClass).EOF OrElse Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
+		' This condition is false when the cursor is at BOF or EOF, which is the state with no
+		' current row. In that case an info object with no values copied is returned.
+		If Not DirectCast(Me.DefaultView, RecordsetClass).EOF AndAlso Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Empresa_estHist = Me.Empresa_estHist
 			objInfo.Contrato_estHist = Me.Contrato_estHist
 			objInfo.NumHist_esthist = Me.NumHist_esthist

@@ -2175,13 +2175,13 @@ End Class
    End Sub
 
  ''' <summary>
- ''' Copies the current row into a new info object. The copy happens when at least one of BOF
- ''' and EOF is false, so only a recordset with both true returns an object with no values set.
- ''' Null data columns are left unset on the returned object.
+ ''' Copies the current row into a new info object. The copy happens only when BOF and EOF are
+ ''' both false, so a recordset at either end returns an object with no values set. Null data
+ ''' columns are left unset on the returned object.
  ''' </summary>
  Public Function GetInfoData() As EstruturaOrcaInfo
        Dim objEstruturaOrcaInfo As EstruturaOrcaInfo = New EstruturaOrcaInfo()
-       If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+       If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 
        objEstruturaOrcaInfo.Empresa_eo = Me.Empresa_eo 
        objEstruturaOrcaInfo.Obra_eo = Me.Obra_eo 

@@ -1543,9 +1543,9 @@ Me.Delete(objEstruturaOrcaCronogramaInfo)
     ''' <returns>EstruturaOrcaCronogramaInfo</returns>
     Public Function GetInfoData () As EstruturaOrcaCronogramaInfo	
 Dim objEstruturaOrcaCronogramaInfo As new EstruturaOrcaCronogramaInfo()
-' The condition is false only when BOF and EOF are both true, meaning the view has no
-' rows. In that case the returned object keeps its default values.
-If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+' The condition is false when BOF or EOF is true, meaning the view has no current row.
+' In that case the returned object keeps its default values.
+If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			     objEstruturaOrcaCronogramaInfo.Empresa_eoc = me.Empresa_eoc
  			     objEstruturaOrcaCronogramaInfo.Obra_eoc = me.Obra_eoc
  			     objEstruturaOrcaCronogramaInfo.NumOrca_eoc = me.NumOrca_eoc

@@ -933,10 +933,9 @@ Public MustInherit Class _EstruturaOrcaGe
     ''' </summary>
     Public Function GetInfoData() As EstruturaOrcaGeInfo
         Dim myInfo As New EstruturaOrcaGeInfo()
-        ' This condition is false only when EOF and BOF are both true, which ADO reports for a
-        ' recordset with no rows. In that case an Info with nothing copied into it is
-        ' returned.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' This condition is false when EOF or BOF is true, which ADO reports when there is no
+        ' current row. In that case an Info with nothing copied into it is returned.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             myInfo.Empresa_eo = Me.Empresa_eo
             myInfo.Obra_eo = Me.Obra_eo
             myInfo.NumOrca_eo = Me.NumOrca_eo

@@ -1385,9 +1385,9 @@ Public MustInherit Class _EstruturaPlan
     ''' </summary>
     Public Function GetInfoData() As EstruturaPlanInfo
         Dim objEstruturaPlanInfo As New EstruturaPlanInfo
-        ' This is False only when the cursor is at both BOF and EOF, which in ADO means the
-        ' recordset is empty. In that case an empty EstruturaPlanInfo is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is False when the cursor is at BOF or EOF, which in ADO means there is no
+        ' current row. In that case an empty EstruturaPlanInfo is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objEstruturaPlanInfo.Empresa_ep = (Me.Empresa_ep)
 

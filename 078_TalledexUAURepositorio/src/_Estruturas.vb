@@ -521,14 +521,14 @@ Public MustInherit Class _Estruturas
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new EstruturasInfo. The condition is false only when both EOF
-	''' and BOF are set, which is an empty recordset; in that case an empty object is returned.
+	''' Copies the current row into a new EstruturasInfo. The condition is false when EOF or BOF is
+	''' set, where there is no current row; in that case an empty object is returned.
 	''' </summary>
 	Public Function GetInfoData() As EstruturasInfo
 	
 		Dim obj as EstruturasInfo = New EstruturasInfo()
 		
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			obj.CodEstru_Est = Me.CodEstru_Est
 			obj.Sequencia_Est = Me.Sequencia_Est
 			' Null columns are not copied, so they keep their EstruturasInfo defaults in obj.

@@ -289,10 +289,9 @@ Inherits SqlClientEntity
 		Public Shadows Function GetInfoData() As EventoConfirmadoInfo
 			Dim objEventoConfirmadoInfo As New EventoConfirmadoInfo
 
-			' EOF and BOF are both true only when the set is empty. In that case the method
-			' returns a new object with no fields assigned instead of reading from an invalid
-			' position.
-			If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+			' EOF or BOF is true when there is no current row. In that case the method returns
+			' a new object with no fields assigned instead of reading from an invalid position.
+			If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 				objEventoConfirmadoInfo.CodEmp_evtc = Me.CodEmp_evtc
 				objEventoConfirmadoInfo.NumSeq_evtc = Me.NumSeq_evtc
 

@@ -1363,9 +1363,9 @@ Public MustInherit Class _EventoConsulta
 	Public Function GetInfoData() As EventoConsultaInfo
         Dim infoData As New EventoConsultaInfo
 
-        ' Fields are copied unless the view is at BOF and EOF together, which in ADO means there
-        ' are no rows. In that case a blank info object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless the view is at BOF or EOF, which in ADO means there is no
+        ' current row. In that case a blank info object with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             infoData.NumSeq_EvtCon  = Me.NumSeq_EvtCon
             infoData.CodEmpresa_EvtCon  = Me.CodEmpresa_EvtCon

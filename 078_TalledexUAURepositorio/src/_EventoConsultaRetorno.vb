@@ -784,9 +784,9 @@ Public MustInherit Class _EventoConsultaRetorno
 
     Dim objEventoConsultaRetornoInfo As New EventoConsultaRetornoInfo
 
-    ' The condition is false only when the view is empty (both BOF and EOF), and then a blank info
+    ' The condition is false when the view has no current row (BOF or EOF), and then a blank info
     ' object is returned.
-    If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+    If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
       ' The key columns and Download_EvtCR are copied without a null check.
       objEventoConsultaRetornoInfo.NumRetorno_EvtCR = NumRetorno_EvtCR

@@ -99,10 +99,10 @@ Partial Public MustInherit Class _EventoPendente
   ''' </summary>
   Public Function GetInfoData() As EventoPendenteInfo
     Dim objEventoPendenteInfo As New EventoPendenteInfo
-    ' EOF and BOF are both true only when the recordset has no rows. In that case a new,
-    ' unfilled EventoPendenteInfo is returned instead of Nothing, so the return value alone does
-    ' not tell an empty recordset from a row of defaults.
-    If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+    ' EOF or BOF is true when the recordset has no current row. In that case a new, unfilled
+    ' EventoPendenteInfo is returned instead of Nothing, so the return value alone does not tell
+    ' a missing row from a row of defaults.
+    If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
       ' These two key columns are the ones Delete uses to find the row again.
       objEventoPendenteInfo.CodEmp_evtp = Me.CodEmp_evtp
       objEventoPendenteInfo.NumSeq_evtp = Me.NumSeq_evtp

@@ -3213,9 +3213,9 @@ Public MustInherit Class _EventoREINF
 
 		objEventoREINFInfo = New EventoREINFInfo()
 
-		' This is false only when EOF and BOF are both true, that is, when the recordset is
-		' empty. The caller then gets a new, unfilled info object.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This is false when EOF or BOF is true, that is, when there is no current row. The
+		' caller then gets a new, unfilled info object.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objEventoREINFInfo.NumEvento_evtr = Me.NumEvento_evtr
 			objEventoREINFInfo.Empresa_evtr = Me.Empresa_evtr
 			' For null columns the info property is left unassigned, so it keeps whatever

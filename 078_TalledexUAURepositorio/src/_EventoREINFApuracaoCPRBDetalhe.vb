@@ -1469,9 +1469,9 @@ Public MustInherit Class _EventoREINFApuracaoCPRBDetalhe
 
 	Public Function GetInfoData() As EventoREINFApuracaoCPRBDetalheInfo
 		Dim objEventoREINFApuracaoCPRBDetalheInfo As New EventoREINFApuracaoCPRBDetalheInfo        
-        ' The object is filled unless EOF and BOF are both true, which in ADO means there are no
-        ' rows. For an empty set the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The object is filled unless EOF or BOF is true, which in ADO means there is no current
+        ' row. Then the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objEventoREINFApuracaoCPRBDetalheInfo.NumEvento_evapd = Me.NumEvento_evapd
 			objEventoREINFApuracaoCPRBDetalheInfo.NumApCprbD_evapd = Me.NumApCprbD_evapd
 			objEventoREINFApuracaoCPRBDetalheInfo.ValTotalBruto_evapd = Me.ValTotalBruto_evapd

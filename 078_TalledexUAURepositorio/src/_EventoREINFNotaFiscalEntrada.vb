@@ -1238,9 +1238,9 @@ Public MustInherit Class _EventoREINFNotaFiscalEntrada
 	Public Function GetInfoData() As EventoREINFNotaFiscalEntradaInfo
 		Dim objEventoREINFNotaFiscalEntradaInfo As New EventoREINFNotaFiscalEntradaInfo
 
-		' This test is false only when the recordset is empty, with both BOF and EOF set. In that
-		' case an info with default values is returned, never Nothing.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' This test is false when there is no current row, with BOF or EOF set. In that case an
+		' info with default values is returned, never Nothing.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objEventoREINFNotaFiscalEntradaInfo.EmpresaNF_evtrnf = EmpresaNF_evtrnf
 			objEventoREINFNotaFiscalEntradaInfo.NumNF_evtrnf = NumNF_evtrnf
 			objEventoREINFNotaFiscalEntradaInfo.NumEvento_evtrnf = NumEvento_evtrnf

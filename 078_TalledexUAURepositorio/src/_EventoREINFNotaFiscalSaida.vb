@@ -1302,9 +1302,9 @@ Public MustInherit Class _EventoREINFNotaFiscalSaida
 
     Public Function GetInfoData() As EventoREINFNotaFiscalSaidaInfo
         Dim objInfo As New EventoREINFNotaFiscalSaidaInfo()
-        ' On an empty recordset both EOF and BOF hold. In that case no field is read and the
+        ' With no current row, EOF or BOF holds. In that case no field is read and the
         ' returned object keeps its default values.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.EmpresaNF_evtrnf = Me.EmpresaNF_evtrnf
             objInfo.NumNF_evtrnf = Me.NumNF_evtrnf
             objInfo.NumEvento_evtrnf = Me.NumEvento_evtrnf

@@ -1637,9 +1637,9 @@ Public MustInherit Class _EventoREINFProcessoPagamento
     Public Function GetInfoData() As EventoREINFProcessoPagamentoInfo	
         Dim objEventoReinfProcessoPagamentoInfo As New EventoREINFProcessoPagamentoInfo()
         
-        ' This condition is false only when the view is both BOF and EOF, which means an empty
-        ' set. In that case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This condition is false when the view is at BOF or EOF, which means there is no
+        ' current row. In that case the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
            	
 		objEventoReinfProcessoPagamentoInfo.NumEvento_evtrp = Me.NumEvento_evtrp
 		objEventoReinfProcessoPagamentoInfo.EmpresaPag_evtrp = Me.EmpresaPag_evtrp

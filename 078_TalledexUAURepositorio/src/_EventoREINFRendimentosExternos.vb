@@ -486,9 +486,9 @@ Public MustInherit Class _EventoREINFRendimentosExternos
 
         Dim objEventoREINFRendimentosExternosInfo As New EventoREINFRendimentosExternosInfo()
 
-        ' This is false only when the cursor is both BOF and EOF, as with an empty recordset. In
-        ' that case the returned Info keeps its default values and no field is read.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the cursor is at BOF or EOF, where there is no current row. In that
+        ' case the returned Info keeps its default values and no field is read.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objEventoREINFRendimentosExternosInfo.Num_evtre = Me.Num_evtre
 

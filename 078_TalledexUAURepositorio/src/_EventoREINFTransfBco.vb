@@ -556,9 +556,9 @@ Public MustInherit Class _EventoREINFTransfBco
 	
 		Dim objEventoREINFTransfBcoInfo As New EventoREINFTransfBcoInfo()
 		
-		' In ADO, BOF and EOF both true means the recordset is empty. The info object is then
+		' In ADO, BOF or EOF true means there is no current row. The info object is then
 		' returned with default values and no row is read.
-		if not (Me.DefaultView.eof AndAlso Me.DefaultView.bof ) then
+		if not (Me.DefaultView.eof OrElse Me.DefaultView.bof ) then
 			With objEventoREINFTransfBcoInfo
 				.Num_evtrtb = Num_evtrtb
 				.NumEvento_evtrtb = NumEvento_evtrtb

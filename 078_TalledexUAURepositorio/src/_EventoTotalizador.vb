@@ -593,9 +593,9 @@ Public MustInherit Class _EventoTotalizador
 
 	Public Function GetInfoData() As EventoTotalizadorInfo
 		Dim objInfo As New EventoTotalizadorInfo()
-		' Fields are copied unless the recordset is at both BOF and EOF, which is the case when it
-		' holds no rows. In that case a new Info with default values is returned, not Nothing.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' Fields are copied unless the recordset is at BOF or EOF, which is the case when it has
+		' no current row. In that case a new Info with default values is returned, not Nothing.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInfo.NumEvtCon_evtt = NumEvtCon_evtt
 			objInfo.CodEmp_evtt = CodEmp_evtt
 			objInfo.TipoEvento_evtt = TipoEvento_evtt

@@ -979,9 +979,9 @@ Public MustInherit Class _EventoWebhook
     Public Function GetInfoData() As EventoWebhookInfo
 
         Dim objEventoWebhookInfo As New EventoWebhookInfo()
-        ' The block is skipped only when EOF and BOF are both true, which means an empty
-        ' recordset. In that case the returned Info keeps its default values.
-        If (Not DefaultView.EOF OrElse Not DefaultView.BOF) Then
+        ' The block is skipped when EOF or BOF is true, which means there is no current
+        ' row. In that case the returned Info keeps its default values.
+        If (Not DefaultView.EOF AndAlso Not DefaultView.BOF) Then
                 objEventoWebhookInfo.Codigo_ewk = Me.Codigo_ewk
                 objEventoWebhookInfo.Evento_ewk = Me.Evento_ewk
                 objEventoWebhookInfo.Descricao_ewk = Me.Descricao_ewk

@@ -1043,9 +1043,8 @@ Public MustInherit Class _Eventos
 	Public Function GetInfoData() As EventosInfo
         Dim objEventosInfo As EventosInfo = New EventosInfo()
 
-		' The info stays empty only when the view is at both BOF and EOF, which means it holds no
-		' rows.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The info stays empty when the view is at BOF or EOF, which means it has no current row.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			' Null columns are not copied, so the info keeps its default value for them.
 			If Me.IsColumnNull("Chave_ev") Then

@@ -1154,9 +1154,9 @@ Public MustInherit Class _Evidencia
        Public Function GetInfoData() As EvidenciaInfo
            Dim objEvidenciaInfo As EvidenciaInfo = New EvidenciaInfo()
 
-           ' Fields are copied unless the view is at both BOF and EOF, which ADO reports for an
-           ' empty recordset. Otherwise an info object with no values assigned is returned.
-           If (Not DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+           ' Fields are copied unless the view is at BOF or EOF, which ADO reports when there
+           ' is no current row. Otherwise an info object with no values assigned is returned.
+           If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
                objEvidenciaInfo.NumCapRH_Ev = Me.NumCapRH_Ev
                objEvidenciaInfo.NumTipCapaci_Ev = Me.NumTipCapaci_Ev
                ' A null column leaves the matching info property unassigned instead of copying a

@@ -916,13 +916,13 @@ Public MustInherit Class _ExameToxicologico
 #End Region
 
     ''' <summary>
-    ''' Copies the current row into a new Info object. Nothing is copied only when the view is
-    ''' at both BOF and EOF, as with no rows; the object then comes back with its defaults. A
-    ''' null nullable column is not copied, so its Info field keeps its default.
+    ''' Copies the current row into a new Info object. Nothing is copied when the view is at
+    ''' BOF or EOF, with no current row; the object then comes back with its defaults. A null
+    ''' nullable column is not copied, so its Info field keeps its default.
     ''' </summary>
     Public Function GetInfoData() As ExameToxicologicoInfo
         Dim objExameToxicologicoInfo As New ExameToxicologicoInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objExameToxicologicoInfo.NumCapRH_Etx = Me.NumCapRH_Etx
             objExameToxicologicoInfo.CodigoExame_Etx = Me.CodigoExame_Etx
             objExameToxicologicoInfo.DataExame_Etx = Me.DataExame_Etx

@@ -1100,14 +1100,14 @@ End Class
     End Sub
     
     ''' <summary>
-    ''' The values are copied unless the view is at BOF and EOF together, which is how ADO
-    ''' reports an empty recordset. In that case the returned info keeps its default values.
+    ''' The values are copied unless the view is at BOF or EOF, which is how ADO reports that
+    ''' there is no current row. In that case the returned info keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As ExcedenteMedInfo
 
         Dim objExcedenteMedInfo As ExcedenteMedInfo = new ExcedenteMedInfo()
 
-        If (Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF()) Then
+        If (Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF()) Then
             objExcedenteMedInfo.Empresa_exmed = Empresa_exmed
 
             objExcedenteMedInfo.Contrato_exmed = Contrato_exmed

@@ -194,8 +194,8 @@ Partial Public MustInherit Class _ExcluMail
 
 		Dim entity_info As New ExcluMailInfo()
 
-		' Both EOF and BOF mean no rows, so an info object with default values is returned.
-		If (Me.DefaultView.EOF = True) AndAlso (Me.DefaultView.BOF = True) Then
+		' EOF or BOF means no current row, so an info object with default values is returned.
+		If (Me.DefaultView.EOF = True) OrElse (Me.DefaultView.BOF = True) Then
 			'Caso o arquivo ExcluMail esteja vazio
 			Return entity_info
 		End If

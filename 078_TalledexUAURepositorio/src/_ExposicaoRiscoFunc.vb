@@ -518,9 +518,9 @@ Public MustInherit Class _ExposicaoRiscoFunc
 
     Public Function GetInfoData() As ExposicaoRiscoFuncInfo
         Dim info As ExposicaoRiscoFuncInfo = New ExposicaoRiscoFuncInfo()
-        ' This test is false only when the cursor is at both BOF and EOF, which means an empty
-        ' recordset. In that case the returned info keeps all its defaults.
-        If Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' This test is false when the cursor is at BOF or EOF, which means there is no current
+        ' row. In that case the returned info keeps all its defaults.
+        If Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(MyBase.DefaultView, UAUADODB.RecordsetClass).BOF Then
             info.Num_ExpRFun = Me.Num_ExpRFun
             info.NumCapRH_ExpRFun = Me.NumCapRH_ExpRFun
             info.DataInicio_ExpRFun = Me.DataInicio_ExpRFun

@@ -2086,7 +2086,7 @@ End Class
     Public Function GetInfoData() as ExtratoInfo 
         Dim objExtratoInfo as ExtratoInfo = new ExtratoInfo()
          
-        If DefaultView.EOF = False OrElse Me.DefaultView.BOF = False then
+        If DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False then
             objExtratoInfo.Empresa_doc = Empresa_doc
             objExtratoInfo.Banco_doc = Banco_doc
             objExtratoInfo.Conta_doc = Conta_doc

@@ -572,9 +572,9 @@ Partial Public MustInherit Class _ExtratoAuditoria
         Dim Dados As New ExtratoAuditoriaInfo
 
 
-        ' The fields are filled unless EOF and BOF are both true, which is the case for an
-        ' empty set. In that case an Info with every field at its default is returned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' The fields are filled unless EOF or BOF is true, which is the case when there is
+        ' no current row. In that case an Info with every field at its default is returned.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             Dados.DataAud_exa = Me.DataAud_exa
             Dados.Num_exa = Me.Num_exa

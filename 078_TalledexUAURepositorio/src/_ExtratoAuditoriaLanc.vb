@@ -820,7 +820,7 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 	End Sub
 
 	''' <summary>
-	''' Always returns a new object and never Nothing. With an empty set both EOF and BOF are
+	''' Always returns a new object and never Nothing. With no current row EOF or BOF is
 	''' true, so every field is left at its default. Optional columns that are null are left
 	''' unset on the returned object.
 	''' </summary>
@@ -830,7 +830,7 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 
 		objExtratoAuditoriaLancInfo = New ExtratoAuditoriaLancInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objExtratoAuditoriaLancInfo.DataAudExa_eal = Me.DataAudExa_eal
 			objExtratoAuditoriaLancInfo.NumExa_eal = Me.NumExa_eal
 			objExtratoAuditoriaLancInfo.Num_eal = Me.Num_eal

@@ -809,10 +809,10 @@ Public MustInherit Class _ExtratoAuditoriaRecebidas
 	Public Overloads Function GetInfoData() As ExtratoAuditoriaRecebidasInfo
 		Dim tmpInfo as new ExtratoAuditoriaRecebidasInfo()
 
-		' Fields are copied unless the view is at both BOF and EOF, which in ADO means it holds no
-		' rows. In that case the returned Info keeps its default values, with Nothing strings and
+		' Fields are copied unless the view is at BOF or EOF, which in ADO means it has no current
+		' row. In that case the returned Info keeps its default values, with Nothing strings and
 		' default dates, so it would fail ValidaDados.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then 
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then 
 			tmpInfo.DataAudExa_ear = Me.DataAudExa_ear 
 			tmpInfo.NumExa_ear = Me.NumExa_ear 
 			tmpInfo.Num_ear = Me.Num_ear 

@@ -1924,13 +1924,13 @@ Public MustInherit Class _ExtratoDevolucaoMaterial
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The condition is false only when the cursor
-    ''' is at both BOF and EOF, as in an empty set; then the info is returned with its defaults.
+    ''' Copies the current row into a new info object. The condition is false when the cursor is
+    ''' at BOF or EOF, where there is no current row; then the info is returned with its defaults.
     ''' </summary>
     Public Function GetInfoData() As ExtratoDevolucaoMaterialInfo
 
         Dim extratodevolucaomaterialInfo As New ExtratoDevolucaoMaterialInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 
 			extratodevolucaomaterialInfo.Num_edm = Me.Num_edm

@@ -787,15 +787,15 @@ Public MustInherit Class _FEstoque
 
 
     ''' <summary>
-    ''' Copies the current row into a new FEstoqueInfo. When the view is empty, the returned object
-    ''' carries only its defaults.
+    ''' Copies the current row into a new FEstoqueInfo. When the view has no current row, the
+    ''' returned object carries only its defaults.
     ''' </summary>
     Public Function GetInfoData() As FEstoqueInfo
         ' RETORNA UMA CLASSE INFO COM OS DADOS DO REGISTRO ATUAL..
         Dim objFEstoqueInfo As FEstoqueInfo = New FEstoqueInfo()
-        ' The block is skipped only when EOF and BOF are both true, which is an empty view. In
-        ' every other case the current row is read.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block is skipped when EOF or BOF is true, where there is no current row. When a
+        ' row is current it is read.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objFEstoqueInfo.Empresa_est = Me.Empresa_est
             objFEstoqueInfo.NumEst_Est = Me.NumEst_Est

@@ -2234,9 +2234,9 @@ Public MustInherit Class _FVSUnidade
 
            Dim objFVSUnidadeInfo As New FVSUnidadeInfo
 
-		' This is false only when BOF and EOF are both set, which is an empty recordset. The
+		' This is false when BOF or EOF is set, which means there is no current row. The
 		' info is then returned with every field at its default.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objFVSUnidadeInfo.Empresa_FvsUn = Me.Empresa_FvsUn
 			objFVSUnidadeInfo.Obra_FvsUn = Me.Obra_FvsUn
 			objFVSUnidadeInfo.CodServico_FvsUn = Me.CodServico_FvsUn

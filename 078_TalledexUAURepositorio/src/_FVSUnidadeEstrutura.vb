@@ -2621,9 +2621,9 @@ Public MustInherit Class _FVSUnidadeEstrutura
 
             Dim objFVSUnidadeEstruturaInfo As New FVSUnidadeEstruturaInfo
 
-            ' Fields are copied unless the view is at both BOF and EOF, which is the case when no
-            ' rows are loaded. Then an info object with default values is returned.
-            If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+            ' Fields are copied unless the view is at BOF or EOF, which is the case when no row
+            ' is current. Then an info object with default values is returned.
+            If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
                 objFVSUnidadeEstruturaInfo.Empresa_FvsUnEst = Me.Empresa_FvsUnEst
                 objFVSUnidadeEstruturaInfo.Obra_FvsUnEst = Me.Obra_FvsUnEst
@@ -2662,7 +2662,7 @@ Public MustInherit Class _FVSUnidadeEstrutura
 
             End If
 
-            ' The result is never Nothing, even when no rows are loaded.
+            ' The result is never Nothing, even when no row is current.
             GetInfoData = objFVSUnidadeEstruturaInfo
 
         End Function

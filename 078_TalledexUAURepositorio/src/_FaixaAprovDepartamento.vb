@@ -1175,8 +1175,8 @@ Partial Public MustInherit Class _FaixaAprovDepartamento
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new record. When the recordset is at both BOF and EOF, as
-    ''' it is when empty, the record keeps its default values.
+    ''' Copies the current row into a new record. When the recordset is at BOF or EOF, with no
+    ''' current row, the record keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As FaixaAprovDepartamentoInfo
 
@@ -1184,7 +1184,7 @@ Partial Public MustInherit Class _FaixaAprovDepartamento
         ' 
         ' Test if has info in this entity
         '
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             '				
             ' Bind data from business entity to info
             '

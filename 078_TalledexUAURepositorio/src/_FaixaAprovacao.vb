@@ -647,9 +647,8 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 	''' <returns></returns>
 	Public Function GetInfoData() As FaixaAprovacaoInfo
 		Dim objFaixaAprovacaoInfo As New FaixaAprovacaoInfo
-		' When the view is both at EOF and BOF, no row is current and a blank info object is
-		' returned.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' When the view is at EOF or BOF, no row is current and a blank info object is returned.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objFaixaAprovacaoInfo.Num_FaixaAp = Me.Num_FaixaAp
 			objFaixaAprovacaoInfo.NumEstAp_faixaAp = Me.NumEstAp_faixaAp
 			objFaixaAprovacaoInfo.ValorInicial_faixaAp = Me.ValorInicial_faixaAp

@@ -716,10 +716,9 @@ Public MustInherit Class _FaixaBoletoOffDetalhe
 
         Dim objFaixaBoletoOffDetalheInfo As New FaixaBoletoOffDetalheInfo
 
-        ' The fields are copied unless the recordset is both at EOF and at BOF, which means it
-        ' has no rows. On an empty recordset the caller gets a new Info object holding only
-        ' its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied unless the recordset is at EOF or at BOF, which means it has no
+        ' current row. Then the caller gets a new Info object holding only its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objFaixaBoletoOffDetalheInfo.Num_fbod = Me.Num_fbod
             objFaixaBoletoOffDetalheInfo.Banco_fbod = Me.Banco_fbod

@@ -1584,14 +1584,14 @@ Public MustInherit Class _FatorLocalizacaoCrd
     End Sub
 
     ''' <summary>
-    ''' Fields are copied unless the view is at both BOF and EOF, which is the case when there are
-    ''' no rows. Then a fresh, unfilled info object is returned.
+    ''' Fields are copied unless the view is at BOF or EOF, which is the case when there is no
+    ''' current row. Then a fresh, unfilled info object is returned.
     ''' </summary>
     Public Function GetInfoData() As FatorLocalizacaoCrdInfo
             
        Dim objFatorLocalizacaoCrdInfo As FatorLocalizacaoCrdInfo = New FatorLocalizacaoCrdInfo()
 
-        If Me.DefaultView.EOF =  False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF =  False AndAlso Me.DefaultView.BOF = False Then
              
             objFatorLocalizacaoCrdInfo.Empresa_flc = Me.Empresa_flc
             objFatorLocalizacaoCrdInfo.Num_flc = Me.Num_flc

@@ -3758,13 +3758,13 @@ Public MustInherit Class _FechaApur
     End Sub
 
     ''' <summary>
-    ''' Builds an info object from the current row. On an empty recordset it returns a new info
+    ''' Builds an info object from the current row. With no current row it returns a new info
     ''' object with every property at its default.
     ''' </summary>
     Public Function GetInfoData() As FechaApurInfo
         Dim objFechaApurInfo As New FechaApurInfo
-        ' EOF and BOF are both true only when the recordset holds no rows.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when the recordset has no current row.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objFechaApurInfo.Empresa_fa = Me.Empresa_fa
             objFechaApurInfo.Mes_fa = Me.Mes_fa

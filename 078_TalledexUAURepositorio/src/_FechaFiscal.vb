@@ -701,9 +701,9 @@ Public MustInherit Class _FechaFiscal
 
     Public Function GetInfoData() As FechaFiscalInfo
         Dim objFechaFiscalInfo As New FechaFiscalInfo()
-        ' The copy is skipped only when EOF and BOF are both true, which ADO reports for an
-        ' empty recordset. The returned object then holds default values.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The copy is skipped when EOF or BOF is true, which ADO reports when there is no
+        ' current row. The returned object then holds default values.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objFechaFiscalInfo.Empresa_Fef = Me.Empresa_Fef
             objFechaFiscalInfo.Tipo_Fef = Me.Tipo_Fef
             objFechaFiscalInfo.Data_Fef = Me.Data_Fef

@@ -551,9 +551,9 @@ Public MustInherit Class _FechaFiscalBancoConta
   
 	Public Function GetInfoData() As FechaFiscalBancoContaInfo
 		Dim objFechaFiscalBancoContaInfo As FechaFiscalBancoContaInfo = New FechaFiscalBancoContaInfo()
-		' A default-filled object is returned only when both EOF and BOF are set, which is the
-		' case for an empty recordset.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' A default-filled object is returned when EOF or BOF is set, which is the case when
+		' there is no current row.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			With objFechaFiscalBancoContaInfo
 				.Empresa_ffbc = Me.Empresa_ffbc
 				.TipoFef_ffbc = Me.TipoFef_ffbc

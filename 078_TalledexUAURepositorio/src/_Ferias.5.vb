@@ -360,9 +360,9 @@ Partial Public MustInherit Class _Ferias
     Public Function GetInfoData() As FeriasInfo
         Dim objFeriasInfo As New FeriasInfo
         
-        ' When the view is at both BOF and EOF there is no current row. The returned FeriasInfo
-        ' then carries only its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF  Then
+        ' When the view is at BOF or EOF there is no current row. The returned FeriasInfo then
+        ' carries only its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF  Then
            
 			objFeriasInfo.Empresa_Fer = Me.Empresa_Fer
 			objFeriasInfo.Obra_Fer = Me.Obra_Fer

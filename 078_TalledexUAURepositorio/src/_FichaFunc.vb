@@ -1960,9 +1960,9 @@ Public MustInherit Class _FichaFunc
 
         objFichaFuncInfo = New FichaFuncInfo()
 
-        ' Fields are copied unless EOF and BOF are both true, as on an empty recordset; in that
+        ' Fields are copied unless EOF or BOF is true, where there is no current row; in that
         ' case the Info comes back with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objFichaFuncInfo.NumCapRH_FFunc = NumCapRH_FFunc
             objFichaFuncInfo.NumTOc_FFunc = NumTOc_FFunc

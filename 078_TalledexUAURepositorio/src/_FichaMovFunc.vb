@@ -914,9 +914,9 @@ Public MustInherit Class _FichaMovFunc
 	
     Public Function GetInfoData() As FichaMovFuncInfo
         Dim objFichaMovFuncInfo As FichaMovFuncInfo = New FichaMovFuncInfo()
-        ' EOF and BOF together mean an empty set, in which case the Info is returned with its
-        ' fields at their defaults.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF means there is no current row, in which case the Info is returned with
+        ' its fields at their defaults.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objFichaMovFuncInfo.NumCapRH_FicMov = Me.NumCapRH_FicMov
 			objFichaMovFuncInfo.NumFicha_FicMov = Me.NumFicha_FicMov
 			objFichaMovFuncInfo.NumToc_FicMov = Me.NumToc_FicMov

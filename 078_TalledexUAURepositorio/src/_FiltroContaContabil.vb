@@ -1367,9 +1367,9 @@ Public MustInherit Class _FiltroContaContabil
 
 	Public Function GetInfoData() As FiltroContaContabilInfo
 		Dim objFiltroContaContabilInfo As New FiltroContaContabilInfo
-		' This copy is skipped only when the recordset is at both BOF and EOF, that is, when
-		' it is empty. In that case an Info with no values set is returned, not Nothing.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This copy is skipped when the recordset is at BOF or EOF, that is, when it has no
+		' current row. In that case an Info with no values set is returned, not Nothing.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objFiltroContaContabilInfo.Mascara_fcc = Me.Mascara_fcc
 			objFiltroContaContabilInfo.Ano_fcc = Me.Ano_fcc
 			objFiltroContaContabilInfo.ContaInicial_fcc = Me.ContaInicial_fcc

@@ -1222,9 +1222,9 @@ Public Function GetInfoData() As FinalidadeInfo
 
    Dim AFinalidadeInfo As FinalidadeInfo
        AFinalidadeInfo = New FinalidadeInfo()
-       ' Fields are copied unless the view is at both BOF and EOF, as with an empty set. In that
-       ' case the returned FinalidadeInfo keeps its default values.
-       If (Not Me.DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+       ' Fields are copied unless the view is at BOF or EOF, where there is no current row. In
+       ' that case the returned FinalidadeInfo keeps its default values.
+       If (Not Me.DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
        
 		AFinalidadeInfo.Num_fin = Me.Num_fin
 		AFinalidadeInfo.Descr_fin = Me.Descr_fin

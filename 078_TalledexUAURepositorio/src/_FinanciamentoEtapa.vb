@@ -3031,9 +3031,9 @@ Public MustInherit Class _FinanciamentoEtapa
 
 		' Always returns a new Info, never Nothing.
 		Dim entitydataRetorno As FinanciamentoEtapaInfo = New FinanciamentoEtapaInfo()
-		' The test fails only when EOF and BOF are both set, as in an empty set. The returned Info
+		' The test fails when EOF or BOF is set, where there is no current row. The returned Info
 		' then keeps its defaults.
-		If ( Not Me.DefaultView.EOF) OrElse ( Not Me.DefaultView.BOF)  Then
+		If ( Not Me.DefaultView.EOF) AndAlso ( Not Me.DefaultView.BOF)  Then
 
 			entitydataRetorno.NumBloco_FinEt = Me.NumBloco_FinEt
 			entitydataRetorno.TxJuros_FinEt = Me.TxJuros_FinEt

@@ -1629,9 +1629,9 @@ Public MustInherit Class _FixaFunc
 
         Dim obj As FixaFuncInfo = New FixaFuncInfo
 
-        ' EOF and BOF together mean an empty set. In that case the returned object has none of
-        ' its fields set. Otherwise the current row is copied into it.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF means there is no current row. In that case the returned object has none
+        ' of its fields set. Otherwise the current row is copied into it.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             obj.NumCapRH_FF = Me.NumCapRH_FF
 

@@ -1234,9 +1234,9 @@ End Class
 
 		Dim objFluxoCxEstCapInfo as FluxoCxEstCapInfo = New FluxoCxEstCapInfo()
 		
-		' EOF and BOF together mean the recordset has no rows. In that case an Info holding
+		' EOF or BOF means the recordset has no current row. In that case an Info holding
 		' only default values is returned, and no field is read.
-		If DefaultView.EOF AndAlso DefaultView.BOF Then
+		If DefaultView.EOF OrElse DefaultView.BOF Then
 			Return objFluxoCxEstCapInfo
 		End If
 			objFluxoCxEstCapInfo.Cap_fccap = Me.Cap_fccap

@@ -1157,10 +1157,9 @@ Public MustInherit Class _FluxoCxEstCategMovFin
     Public Function GetInfoData() As FluxoCxEstCategMovFinInfo
         Dim objFluxoCxEstCategMovFinInfo As New FluxoCxEstCategMovFinInfo
 
-        ' The condition is false only when the view is at both BOF and EOF, which is the case
-        ' for an empty recordset. In that case a fresh info object with default values is
-        ' returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when the view is at BOF or EOF, which is the case when there
+        ' is no current row. In that case a fresh info object with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objFluxoCxEstCategMovFinInfo.Num_fcc = Me.Num_fcc
             objFluxoCxEstCategMovFinInfo.CategMovFin_fcc = Me.CategMovFin_fcc
             objFluxoCxEstCategMovFinInfo.NumLayout_fcc = Me.NumLayout_fcc

@@ -570,9 +570,9 @@ Public MustInherit Class _FluxoCxEstViabilidade
 	Public Function GetInfoData() As FluxoCxEstViabilidadeInfo
 		Dim objFluxoCxEstViabilidadeInfo As new FluxoCxEstViabilidadeInfo()
 
-		' The fields are copied unless the view is at BOF and EOF together, which ADO reports for
-		' an empty recordset. In that case the returned object keeps its default values.
-		If ( not Me.DefaultView.EOF OrElse not Me.DefaultView.BOF) Then
+		' The fields are copied unless the view is at BOF or EOF, which ADO reports when there is
+		' no current row. In that case the returned object keeps its default values.
+		If ( not Me.DefaultView.EOF AndAlso not Me.DefaultView.BOF) Then
 
 			objFluxoCxEstViabilidadeInfo.NumLayout_FcViab = Me.NumLayout_FcViab
 

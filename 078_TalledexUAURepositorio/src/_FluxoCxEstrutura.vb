@@ -2035,10 +2035,10 @@ Public MustInherit Class _FluxoCxEstrutura
         
 		Dim objFluxoCxEstruturaInfo As New FluxoCxEstruturaInfo
 		
-		' The fields are copied only unless BOF and EOF are both true, which is the case for an
-		' empty recordset. In that case the caller gets a FluxoCxEstruturaInfo with default values
-		' and no way to tell it apart from a real row.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		' The fields are copied unless BOF or EOF is true, which is the case when there is no
+		' current row. In that case the caller gets a FluxoCxEstruturaInfo with default values and
+		' no way to tell it apart from a real row.
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objFluxoCxEstruturaInfo.NumLayout_Fce = Me.NumLayout_Fce
 			objFluxoCxEstruturaInfo.Item_Fce = Me.Item_Fce
 			objFluxoCxEstruturaInfo.Tipo_Fce = Me.Tipo_Fce

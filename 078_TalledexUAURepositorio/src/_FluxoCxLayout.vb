@@ -835,9 +835,9 @@ Public MustInherit Class _FluxoCxLayout
         Dim objInfoData As FluxoCxLayoutInfo
         objInfoData = New FluxoCxLayoutInfo
 
-        ' Fields are copied unless EOF and BOF are both set, which happens with no rows. In
+        ' Fields are copied unless EOF or BOF is set, which happens with no current row. In
         ' that case a new object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfoData.Num_Fcl = Me.Num_Fcl
             objInfoData.Descricao_Fcl = Me.Descricao_Fcl
             objInfoData.UsrAlt_Fcl = Me.UsrAlt_Fcl

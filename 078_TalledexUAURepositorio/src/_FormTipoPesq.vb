@@ -1049,9 +1049,9 @@ End Class
     Public Function GetInfoData() As FormTipoPesqInfo
 		Dim entidade As FormTipoPesqInfo = new FormTipoPesqInfo()
 
-		' The fields are read unless `EOF` and `BOF` are both true, as they are for an empty view.
-		' In that case the entity comes back with its default values.
-		If (Not(Me.DefaultView.EOF) OrElse Not(Me.DefaultView.BOF)) Then
+		' The fields are read unless `EOF` or `BOF` is true, as it is when there is no current
+		' row. In that case the entity comes back with its default values.
+		If (Not(Me.DefaultView.EOF) AndAlso Not(Me.DefaultView.BOF)) Then
 			entidade.NumForm_ftp = Me.NumForm_ftp
 			entidade.UsrCad_ftp = Me.UsrCad_ftp
 			entidade.DataCad_ftp = Me.DataCad_ftp

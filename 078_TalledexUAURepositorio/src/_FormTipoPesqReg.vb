@@ -504,9 +504,9 @@ Inherits SqlClientEntity
 		Dim objFormTipoPesqRegInfo As FormTipoPesqRegInfo = New FormTipoPesqRegInfo()
 
 
-		' EOF and BOF are both true only when there are no rows. In that case the returned
+		' EOF or BOF is true when there is no current row. In that case the returned
 		' object keeps its default values instead of reading the current row.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			objFormTipoPesqRegInfo.NumForm_ftpR = Me.NumForm_ftpR
 			objFormTipoPesqRegInfo.CodFrm_ftpR = Me.CodFrm_ftpR
 			objFormTipoPesqRegInfo.Identificador_ftpR = Me.Identificador_ftpR

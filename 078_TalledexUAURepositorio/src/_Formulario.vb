@@ -1382,9 +1382,9 @@ cmd.CommandText = String.Format( "INSERT INTO [{0}] ({1}) VALUES ({2})  ", Me.Qu
 	Public Function GetInfoData() As FormularioInfo
            Dim objFormularioInfo As FormularioInfo = New FormularioInfo
 
-           ' The body is skipped only when BOF and EOF are both true, that is, when the recordset
-           ' is empty. In that case a FormularioInfo with no members assigned is returned.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' The body is skipped when BOF or EOF is true, that is, when there is no current row.
+           ' In that case a FormularioInfo with no members assigned is returned.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                objFormularioInfo.Num_Form = Num_Form
                objFormularioInfo.Descr_Form = Descr_Form
 

@@ -1330,9 +1330,9 @@ Public MustInherit Class _FormularioEstrutCons
 #Region "GetInfo"
     Public Function GetInfoData() As FormularioEstrutConsInfo
         Dim objFormularioEstrutConsInfo As FormularioEstrutConsInfo = New FormularioEstrutConsInfo()
-        ' Fields are copied unless EOF and BOF are both set, as happens on an empty recordset. In
+        ' Fields are copied unless EOF or BOF is set, as happens when there is no current row. In
         ' that case an Info holding default values is returned, not Nothing.
-        If ((Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False)) Then
+        If ((Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False)) Then
             objFormularioEstrutConsInfo.CodFrm_fec = Me.CodFrm_fec
             objFormularioEstrutConsInfo.NumPasta_fec = Me.NumPasta_fec
             objFormularioEstrutConsInfo.TipoPasta_fec = Me.TipoPasta_fec

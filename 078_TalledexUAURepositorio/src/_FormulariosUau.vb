@@ -921,9 +921,9 @@ Public MustInherit Class _FormulariosUau
        Public Function GetInfoData() As FormulariosUauInfo
            Dim objFormulariosUauInfo As FormulariosUauInfo = New FormulariosUauInfo
 
-           ' Fields are copied unless the view is both at BOF and at EOF, which is the
-           ' empty-recordset case. In that case a blank info object is returned.
-           If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+           ' Fields are copied unless the view is at BOF or at EOF, where there is no
+           ' current row. In that case a blank info object is returned.
+           If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
                objFormulariosUauInfo.Cod_frm = Me.Cod_frm
                objFormulariosUauInfo.Descr_frm = Me.Descr_frm
                objFormulariosUauInfo.DataCad_frm = Me.DataCad_frm

@@ -673,9 +673,9 @@ End Property
 
     Public Function GetInfoData() As FornecContratoInfo
         Dim objInfo As FornecContratoInfo = New FornecContratoInfo()
-        ' When BOF and EOF are both set, as on an empty recordset, the returned object keeps
-        ' its default values. In every other state the current row's key values are copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' When BOF or EOF is set, as with no current row, the returned object keeps its
+        ' default values. When a row is current, its key values are copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Empresa_FornCont = Empresa_FornCont
             objInfo.CodCont_FornCont = CodCont_FornCont
             objInfo.CodPes_FornCont = CodPes_FornCont

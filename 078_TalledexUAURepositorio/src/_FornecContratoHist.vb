@@ -1043,9 +1043,9 @@ Public MustInherit Class _FornecContratoHist
 
        Public Function GetInfoData() As FornecContratoHistInfo
            Dim info As FornecContratoHistInfo = New FornecContratoHistInfo()
-           ' An empty recordset has both EOF and BOF set, and then the Info is returned without
-           ' the fields below being copied.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' With no current row EOF or BOF is set, and then the Info is returned without the
+           ' fields below being copied.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                info.CodPes_FornContHist = Me.CodPes_FornContHist
                info.Empresa_FornContHist = Me.Empresa_FornContHist
                info.CodCont_FornContHist = Me.CodCont_FornContHist

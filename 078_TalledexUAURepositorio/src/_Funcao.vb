@@ -1982,9 +1982,9 @@ End Class
 
 	Public Function GetInfoData() As FuncaoInfo
 		Dim objFuncaoInfo As FuncaoInfo = New FuncaoInfo()
-		' The copy is skipped only when EOF and BOF are both true, which for a recordset means it
-		' has no rows. In that case the returned info is a new, unfilled FuncaoInfo.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The copy is skipped when EOF or BOF is true, which for a recordset means it has no
+		' current row. In that case the returned info is a new, unfilled FuncaoInfo.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objFuncaoInfo.Num_Func = Num_Func
 			objFuncaoInfo.Descricao_Func = Descricao_Func
 			' When a column is NULL, the matching info property is not assigned.

@@ -1249,9 +1249,9 @@ Public MustInherit Class _FuncaoEmpresa
 
       Dim objFuncaoEmpresaInfo As New FuncaoEmpresaInfo()
 	
-    	' True unless the view is at BOF and EOF at once, as on an empty rowset. In that case the
+    	' True unless the view is at BOF or EOF, where there is no current row. In that case the
     	' returned object keeps all its defaults.
-    	If (Not Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+    	If (Not Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
     	
     	objFuncaoEmpresaInfo.NumFunc_FunEmp = Me.NumFunc_FunEmp
     	objFuncaoEmpresaInfo.CodEmp_FunEmp = Me.CodEmp_FunEmp

@@ -3443,15 +3443,14 @@ Public MustInherit Class _GestaoFinImobParcelaCriada
     End Sub
 
     ''' <summary>
-    ''' Returns a new info filled from the current row. The condition is false only when the view is
-    ''' both BOF and EOF, i.e. holds no rows; then every field keeps the info's defaults. If the
-    ''' cursor is only at BOF or only at EOF, the properties are read anyway.
+    ''' Returns a new info filled from the current row. The condition is false when the view is at
+    ''' BOF or EOF, i.e. has no current row; then every field keeps the info's defaults.
     ''' </summary>
     Public Function GetInfoData() As GestaoFinImobParcelaCriadaInfo
 
         Dim retorno As GestaoFinImobParcelaCriadaInfo = New GestaoFinImobParcelaCriadaInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             retorno.ID_gfpc = Me.ID_gfpc
 

@@ -2466,15 +2466,15 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
 	End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the view is empty, meaning BOF and EOF are both
-    ''' set, the info comes back with default field values, never Nothing.
+    ''' Copies the current row into a new info. When the view has no current row, meaning BOF or EOF
+    ''' is set, the info comes back with default field values, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As GestaoFinImobParcelaCriadaEmAbertoInfo
 
 		Dim objGestaoFinImobParcelaCriadaEmAbertoInfo As GestaoFinImobParcelaCriadaEmAbertoInfo
 		objGestaoFinImobParcelaCriadaEmAbertoInfo = New GestaoFinImobParcelaCriadaEmAbertoInfo
 
-		If Not(Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not(Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 		
 			objGestaoFinImobParcelaCriadaEmAbertoInfo.[ID_gfea] = Me.[ID_gfea]
 			objGestaoFinImobParcelaCriadaEmAbertoInfo.[IDParcelaCriada_gfea] = Me.[IDParcelaCriada_gfea]

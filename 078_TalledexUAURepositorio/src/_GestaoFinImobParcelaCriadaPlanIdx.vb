@@ -775,9 +775,9 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaPlanIdx
 
         Dim objT As New GestaoFinImobParcelaCriadaPlanIdxInfo
 
-        ' Fields are copied unless EOF and BOF are both true. On an empty set the returned
+        ' Fields are copied unless EOF or BOF is true. With no current row the returned
         ' Info holds only default values.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 
             objT.IDParcelaEmAberto_gfidx = Me.IDParcelaEmAberto_gfidx
             objT.CodIdx_gfidx = Me.CodIdx_gfidx

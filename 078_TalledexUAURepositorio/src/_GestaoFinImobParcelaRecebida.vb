@@ -825,9 +825,9 @@ Public MustInherit Class _GestaoFinImobParcelaRecebida
 
     Public Function GetInfoData() As GestaoFinImobParcelaRecebidaInfo
         Dim ret = New GestaoFinImobParcelaRecebidaInfo
-        ' Fields are copied unless the view is at both BOF and EOF, which ADO reports for an empty
-        ' recordset. In that case an info holding default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless the view is at BOF or EOF, which ADO reports when there is no
+        ' current row. In that case an info holding default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ret.ID_gfrec = Me.ID_gfrec
             ret.IDParcelaCriada_gfrec = Me.IDParcelaCriada_gfrec
             ret.Empresa_gfrec = Me.Empresa_gfrec

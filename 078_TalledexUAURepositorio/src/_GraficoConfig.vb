@@ -1714,9 +1714,9 @@ Public MustInherit Class _GraficoConfig
         Public Function GetInfoData() As GraficoConfigInfo
             Dim objInfoData As GraficoConfigInfo = New GraficoConfigInfo
 
-            ' The fields are copied unless the view is at both BOF and EOF, which in ADO means it
-            ' holds no rows. In that case an Info with default values is returned.
-            If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+            ' The fields are copied unless the view is at BOF or EOF, which in ADO means it has
+            ' no current row. In that case an Info with default values is returned.
+            If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
                 objInfoData.NumEtc_gfc = Me.NumEtc_gfc
                 objInfoData.NumCons_gfc = Me.NumCons_gfc
                 objInfoData.NumEcg_gfc = Me.NumEcg_gfc

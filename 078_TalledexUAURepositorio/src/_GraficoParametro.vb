@@ -181,9 +181,9 @@ Partial Public Class _GraficoParametro
     Public Function GetInfoData() As GraficoParametroInfo
 
         Dim info As New GraficoParametroInfo
-        ' Values are copied unless BOF and EOF are both set, which for an ADO recordset means it
-        ' has no rows. In that case a default info is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Values are copied unless BOF or EOF is set, which for an ADO recordset means it has no
+        ' current row. In that case a default info is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             info.Parametro_gfp = Me.Parametro_gfp
             info.NumEtc_gfp = Me.NumEtc_gfp

@@ -1097,9 +1097,9 @@ Public Function GetInfoData() As GrauInstrucaoInfo
 
     Dim objGrauInstrucaoInfo As New GrauInstrucaoInfo
 
-    ' True unless the view is at both EOF and BOF, which is the case for an empty view. In
+    ' True unless the view is at EOF or BOF, which is the case with no current row. In
     ' that case the returned object keeps all its default values.
-    If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+    If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
         objGrauInstrucaoInfo.Codigo_grau = Me.Codigo_grau
     

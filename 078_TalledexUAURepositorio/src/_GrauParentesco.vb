@@ -1075,9 +1075,9 @@ Public MustInherit Class _GrauParentesco
 
 		Dim ob As GrauParentescoInfo = New GrauParentescoInfo()
 
-		' The info object is filled unless the view is at both BOF and EOF, which means it has
-		' no rows. In that case every field keeps its default value.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The info object is filled unless the view is at BOF or EOF, which means it has no
+		' current row. In that case every field keeps its default value.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			ob.Num_Gpar = Me.Num_Gpar
 			ob.Descricao_Gpar = Me.Descricao_Gpar
 			ob.UsrAlt_Gpar = Me.UsrAlt_Gpar

@@ -515,9 +515,9 @@ Public MustInherit Class _GrpProg
     Public Function GetInfoData() As GrpProgInfo
         Dim objGrpProgInfo As New GrpProgInfo()
 
-        ' An info with no fields set is returned only when the recordset is both EOF and BOF,
-        ' which means it is empty.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' An info with no fields set is returned when the recordset is at EOF or BOF, which
+        ' means it has no current row.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
 
             objGrpProgInfo.Grp_gp = Me.Grp_gp
 

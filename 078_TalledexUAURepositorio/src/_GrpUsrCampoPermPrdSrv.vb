@@ -518,13 +518,12 @@ Public MustInherit Class _GrpUsrCampoPermPrdSrv
         End Try
     End Sub
     ''' <summary>
-    ''' Always returns a new info object. Fields are copied unless both BOF and EOF are set,
-    ''' which in ADO means the view has no rows. In that case the object keeps its default
-    ''' values.
+    ''' Always returns a new info object. Fields are copied unless BOF or EOF is set, which in
+    ''' ADO means the view has no current row. In that case the object keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As GrpUsrCampoPermPrdSrvInfo
         Dim objGrpUsrCampoPermPrdSrvInfo As New GrpUsrCampoPermPrdSrvInfo
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
             objGrpUsrCampoPermPrdSrvInfo.CodGrupo_gucp = Me.CodGrupo_gucp
             objGrpUsrCampoPermPrdSrvInfo.Campo_gucp = Me.Campo_gucp
             objGrpUsrCampoPermPrdSrvInfo.Tabela_gucp = Me.Tabela_gucp

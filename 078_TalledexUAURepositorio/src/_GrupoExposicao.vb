@@ -1405,9 +1405,9 @@ Public MustInherit Class _GrupoExposicao
     Public Function GetInfoData() As GrupoExposicaoInfo
         Dim objGrupoExposicaoInfo As GrupoExposicaoInfo = New GrupoExposicaoInfo()
 
-        ' The test fails only when the recordset is at BOF and EOF together, which in ADO means it
-        ' has no rows. In that case a blank info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when the recordset is at BOF or EOF, which in ADO means it has no current
+        ' row. In that case a blank info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objGrupoExposicaoInfo.Num_gExp = Me.Num_gExp
             objGrupoExposicaoInfo.Descricao_gExp = Me.Descricao_gExp

@@ -1225,10 +1225,9 @@ Public MustInherit Class _GrupoExposicaoAgentesNoc
     ''' </summary>
     Public Function GetInfoData() As GrupoExposicaoAgentesNocInfo
         Dim info As New GrupoExposicaoAgentesNocInfo
-        ' Because of OrElse, the copy is skipped only when the view is at EOF and at BOF
-        ' together, as with an empty set. In that case the info is returned with nothing
-        ' copied into it.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' Because of AndAlso, the copy is skipped when the view is at EOF or at BOF, as with
+        ' no current row. In that case the info is returned with nothing copied into it.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
             info.NumGExp_gExpAg = Me.NumGExp_gExpAg
             info.CodAgenteNoc_gExpAg = Me.CodAgenteNoc_gExpAg
             info.TipoAgenteNoc_gExpAg = Me.TipoAgenteNoc_gExpAg

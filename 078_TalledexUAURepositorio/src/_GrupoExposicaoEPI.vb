@@ -1430,8 +1430,8 @@ Public ReadOnly Property Joins as JoinsProxy
 
         Dim objGrupoExposicaoEPIInfo As New GrupoExposicaoEPIInfo
 
-        ' With no rows, EOF and BOF are both true, so an empty GrupoExposicaoEPIInfo is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' With no current row, EOF or BOF is true, so an empty GrupoExposicaoEPIInfo is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objGrupoExposicaoEPIInfo.NumGExp_gExpEpi = Me.NumGExp_gExpEpi
 			objGrupoExposicaoEPIInfo.CodAgenteNoc_gExpEpi = Me.CodAgenteNoc_gExpEpi

@@ -954,9 +954,9 @@ Public MustInherit Class _GrupoPatrimonio
 	
 		Dim objGrupoPatrimonioInfo As New GrupoPatrimonioInfo
 	
-		' The fields are copied unless the view is both BOF and EOF, which is the empty case. For
-		' an empty set the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied unless the view is at BOF or EOF, where there is no current row.
+		' Then the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			
 			objGrupoPatrimonioInfo.Codigo_GrPat = Me.Codigo_GrPat
 			objGrupoPatrimonioInfo.Descricao_GrPat = Me.Descricao_GrPat

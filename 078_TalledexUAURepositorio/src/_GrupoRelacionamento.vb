@@ -1064,9 +1064,9 @@ End Class
          Dim objGrupoRelacionamentoInfo As GrupoRelacionamentoInfo     
          objGrupoRelacionamentoInfo = New GrupoRelacionamentoInfo() 
 
-       ' An empty set, where BOF and EOF are both true, returns an info object whose fields keep
-       ' their defaults.
-       If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+       ' With no current row, where BOF or EOF is true, an info object whose fields keep their
+       ' defaults is returned.
+       If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
       
 		    objGrupoRelacionamentoInfo.Num_grlc = Num_grlc
 

@@ -1502,7 +1502,7 @@ Public Sub Alter(byval objGruposDeEmpresaInfo As GruposDeEmpresaInfo)
     End Sub
 
     ''' <summary>
-    ''' On an empty view, where BOF and EOF are both true, a new info with no values set is
+    ''' With no current row, where BOF or EOF is true, a new info with no values set is
     ''' returned. Otherwise the current row is copied. Nullable columns that are null are left
     ''' unset on the returned info.
     ''' </summary>
@@ -1510,7 +1510,7 @@ Public Sub Alter(byval objGruposDeEmpresaInfo As GruposDeEmpresaInfo)
         Dim objInfo as GruposDeEmpresaInfo
         objInfo = New GruposDeEmpresaInfo()
 
-        If not(Me.DefaultView.EOF) OrElse not(Me.DefaultView.BOF) Then
+        If not(Me.DefaultView.EOF) AndAlso not(Me.DefaultView.BOF) Then
             objInfo.Codigo_cger = Codigo_cger
             objInfo.Desc_cger = Desc_cger
             If Me.IsColumnNull("Anexos_cger") Then

@@ -1560,9 +1560,9 @@ Public MustInherit Class _GruposDeObra
         Public Function GetInfoData() As GruposDeObraInfo
             Dim info As GruposDeObraInfo = New GruposDeObraInfo
             
-            ' The body is skipped only when BOF and EOF are both true, meaning the recordset has
-            ' no rows. In that case the returned info keeps all its defaults.
-            If not Me.DefaultView.EOF OrElse not Me.DefaultView.BOF Then
+            ' The body is skipped when BOF or EOF is true, meaning the recordset has no current
+            ' row. In that case the returned info keeps all its defaults.
+            If not Me.DefaultView.EOF AndAlso not Me.DefaultView.BOF Then
             
                 info.Codigo_cger = Me.Codigo_cger
                 

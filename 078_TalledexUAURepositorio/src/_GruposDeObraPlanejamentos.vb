@@ -1034,9 +1034,9 @@ Public MustInherit Class _GruposDeObraPlanejamentos
 
     Public Function GetInfoData() As GruposDeObraPlanejamentosInfo
         Dim objGruposDeObraPlanejamentosInfoInfo As New GruposDeObraPlanejamentosInfo
-        ' The fields are left at their defaults only when EOF and BOF are both set, which is the
-        ' case for an empty recordset.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are left at their defaults when EOF or BOF is set, which is the case when
+        ' there is no current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                 
                 objGruposDeObraPlanejamentosInfoInfo.CodGrupo_gop = Me.CodGrupo_gop 
                 objGruposDeObraPlanejamentosInfoInfo.NumPpl_gop = Me.NumPpl_gop 

@@ -1051,9 +1051,9 @@ End Sub
 Public Function GetInfoData() As GruposDeUsuarioInfo
     Dim objGruposDeUsuarioInfo As New GruposDeUsuarioInfo()
 
-    ' The test fails only when the view is at both BOF and EOF, which is the empty-recordset
-    ' case. The returned info then has no fields set.
-    If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+    ' The test fails when the view is at BOF or EOF, where there is no current row. The
+    ' returned info then has no fields set.
+    If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
         objGruposDeUsuarioInfo.Cod_cad = Me.Cod_cad
         objGruposDeUsuarioInfo.Descr_cad = Me.Descr_cad

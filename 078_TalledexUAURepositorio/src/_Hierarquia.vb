@@ -1433,14 +1433,14 @@ Public MustInherit Class _Hierarquia
 #Region "        GetInfoData        "
 
 	''' <summary>
-	''' Returns an Info object with default values when the recordset is empty, that is, when both
-	''' BOF and EOF are set.
+	''' Returns an Info object with default values when the recordset has no current row, that is,
+	''' when BOF or EOF is set.
 	''' </summary>
 	Public Function GetInfoData() As HierarquiaInfo
 
 		Dim objHierarquia As New HierarquiaInfo
 
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objHierarquia.Cod_hrq = Me.Cod_hrq
 			objHierarquia.Descr_hrq = Me.Descr_hrq
 			objHierarquia.DataCad_hrq = Me.DataCad_hrq

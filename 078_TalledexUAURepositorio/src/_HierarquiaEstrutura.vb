@@ -880,9 +880,8 @@ Public MustInherit Class _HierarquiaEstrutura
 
 	Public Function GetInfoData() As HierarquiaEstruturaInfo
 		Dim objInfo As New HierarquiaEstruturaInfo()
-		' On an empty set, where both BOF and EOF are true, the returned object keeps its default
-		' values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' With no current row, where BOF or EOF is true, the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.CodCargo_hqe = Me.CodCargo_hqe
 			objInfo.CodHrq_hqe = Me.CodHrq_hqe
 			objInfo.NumNivel_hqe = Me.NumNivel_hqe

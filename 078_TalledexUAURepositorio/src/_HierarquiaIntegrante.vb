@@ -549,14 +549,13 @@ Public MustInherit Class _HierarquiaIntegrante
 	End Sub
 
 	''' <summary>
-	''' The values are read from the current row. The condition is false only when the cursor is
-	''' at both BOF and EOF, which means an empty set, and then an Info with no values set is
-	''' returned.
+	''' The values are read from the current row. The condition is false when the cursor is at BOF or
+	''' EOF, which means there is no current row, and then an Info with no values set is returned.
 	''' </summary>
 	Public Function GetInfoData() As HierarquiaIntegranteInfo
 		Dim HierarquiaIntegranteInfo As New HierarquiaIntegranteInfo
 
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			HierarquiaIntegranteInfo.CodHrq_hqi = CodHrq_hqi
 			HierarquiaIntegranteInfo.CodCargo_hqi = CodCargo_hqi
 			HierarquiaIntegranteInfo.CodPes_hqi = CodPes_hqi

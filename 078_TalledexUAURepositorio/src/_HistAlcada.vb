@@ -1802,9 +1802,9 @@ Public MustInherit Class _HistAlcada
     Public Function GetInfoData() As HistAlcadaInfo
         Dim objHistAlcadaInfo As New HistAlcadaInfo
 
-        ' The body is skipped only when the view is at BOF and EOF together, i.e. holds no
-        ' rows. In that case the returned info object keeps all its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The body is skipped when the view is at BOF or EOF, i.e. has no current row. In
+        ' that case the returned info object keeps all its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objHistAlcadaInfo.Empresa_halc = Me.Empresa_halc
             objHistAlcadaInfo.Login_halc = Me.Login_halc
             objHistAlcadaInfo.Tipo_halc = Me.Tipo_halc

@@ -1416,9 +1416,9 @@ Public MustInherit Class _HistCargos
 
     Public Function GetInfoData() As HistCargosInfo
         Dim objClass As New HistCargosInfo
-        ' Under ADO, BOF and EOF are both true only when the view has no rows. In that case a
+        ' Under ADO, BOF or EOF is true when the view has no current row. In that case a
         ' blank HistCargosInfo is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objClass.NumCapRH_HCar = Me.NumCapRH_HCar      
 			objClass.CodCargo_HCar = Me.CodCargo_HCar      
 			objClass.DataInicio_HCar = Me.DataInicio_HCar      

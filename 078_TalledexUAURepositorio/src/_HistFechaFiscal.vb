@@ -1605,15 +1605,15 @@ Public MustInherit Class _HistFechaFiscal
 	End Sub 
 	
     ''' <summary>
-    ''' Returns a default Info when the view is empty (both BOF and EOF). Otherwise the current row
-    ''' is copied. A null DataEncerramentoAtividade_hff leaves that Info field at its default
+    ''' Returns a default Info when the view has no current row (BOF or EOF). Otherwise the current
+    ''' row is copied. A null DataEncerramentoAtividade_hff leaves that Info field at its default
     ''' instead of reading the column.
     ''' </summary>
     Public Function GetInfoData() As HistFechaFiscalInfo
 
         Dim objHistFechaFiscalInfo As New HistFechaFiscalInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF  Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF  Then
 			
 			objHistFechaFiscalInfo.Empresa_hff = Me.Empresa_hff 
 			objHistFechaFiscalInfo.Tipo_hff = Me.Tipo_hff 

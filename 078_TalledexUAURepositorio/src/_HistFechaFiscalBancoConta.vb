@@ -1796,9 +1796,9 @@ End Property
 
     Public Function GetInfoData() As HistFechaFiscalBancoContaInfo
         Dim objHistFechaFiscalBancoContaInfo As New HistFechaFiscalBancoContaInfo()
-        ' The condition is false only when BOF and EOF are both true, meaning the recordset has no
-        ' rows. In that case an info object with default field values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when BOF or EOF is true, meaning the recordset has no current
+        ' row. In that case an info object with default field values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objHistFechaFiscalBancoContaInfo.NumHist_hffbc = Me.NumHist_hffbc
             objHistFechaFiscalBancoContaInfo.Empresa_hffbc = Me.Empresa_hffbc
             objHistFechaFiscalBancoContaInfo.NumBanco_hffbc = Me.NumBanco_hffbc

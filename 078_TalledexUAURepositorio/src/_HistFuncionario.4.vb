@@ -407,14 +407,14 @@ Partial Public MustInherit Class _HistFuncionario
 
     ''' <summary>
     ''' Builds a new info object from the current row. It never returns Nothing. When the view
-    ''' is both at BOF and EOF, the object comes back with no fields set.
+    ''' is at BOF or EOF, the object comes back with no fields set.
     ''' </summary>
     Public Function GetInfoData() As HistFuncionarioInfo
         Dim objHistFuncionarioInfo As New HistFuncionarioInfo
 
-        ' The fields are skipped only when EOF and BOF are both true. If either flag is False,
-        ' the current row's fields are read.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are skipped when EOF or BOF is true. Only if both flags are False are the
+        ' current row's fields read.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' The two key columns are read without a null check, the opposite direction of
             ' AddNew.
             objHistFuncionarioInfo.NumCapRH_HistFunc = NumCapRH_HistFunc
@@ -689,7 +689,7 @@ Partial Public MustInherit Class _HistFuncionario
             objHistFuncionarioInfo.UsrAlt_HistFunc = UsrAlt_HistFunc
 
         End If
-        ' The same object type comes back on both branches. Callers cannot tell an empty view
+        ' The same object type comes back on both branches. Callers cannot tell a missing row
         ' from a row of defaults by the return value alone.
         Return objHistFuncionarioInfo
     End Function

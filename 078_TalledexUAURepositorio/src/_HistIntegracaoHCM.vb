@@ -767,9 +767,9 @@ Protected Overrides Function GetInsertCommand() As UAUADODB.Command
 
     Public Function GetInfoData() As HistIntegracaoHCMInfo
         Dim objHistIntegracaoHCMInfo As HistIntegracaoHCMInfo = New HistIntegracaoHCMInfo
-        ' An empty recordset is at both BOF and EOF, and then the Info is returned with only its
-        ' default values.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' A recordset with no current row is at BOF or EOF, and then the Info is returned with
+        ' only its default values.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objHistIntegracaoHCMInfo.Num_hih = Me.Num_hih
             objHistIntegracaoHCMInfo.Tipo_hih = Me.Tipo_hih
             objHistIntegracaoHCMInfo.Empresa_hih = Me.Empresa_hih

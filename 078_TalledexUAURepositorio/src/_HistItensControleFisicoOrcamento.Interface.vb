@@ -193,15 +193,15 @@ Partial Public MustInherit Class _HistItensControleFisicoOrcamento
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. When the recordset is empty, the Info comes back
-    ''' with only its own defaults.
+    ''' Copies the current row into a new Info. When there is no current row, the Info comes
+    ''' back with only its own defaults.
     ''' </summary>
     Public Function GetInfoData() As HistItensControleFisicoOrcamentoInfo
         Dim objHistItensControleFisicoOrcamentoInfo As New HistItensControleFisicoOrcamentoInfo
 
-        ' EOF and BOF are both true only when the recordset has no rows, so this test does not
-        ' skip a cursor that sits past the last row of a non-empty set.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF And CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' EOF or BOF is true when there is no current row, so this test also skips a cursor
+        ' that sits past the last row.
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF Or CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objHistItensControleFisicoOrcamentoInfo.Num_hicfo = Me.Num_hicfo
             objHistItensControleFisicoOrcamentoInfo.EmpresaOrc_hicfo = Me.EmpresaOrc_hicfo
             objHistItensControleFisicoOrcamentoInfo.ObraOrc_hicfo = Me.ObraOrc_hicfo

@@ -1669,10 +1669,10 @@ Public MustInherit Class _HistJustExtrapolamentoLFF
 #Region "CutomInfo"
     Public Function GetInfoData() As HistJustExtrapolamentoLFFInfo
         Dim objHistJustExtrapolamentoLFFInfo As HistJustExtrapolamentoLFFInfo = New HistJustExtrapolamentoLFFInfo
-        ' When the view is both BOF and EOF no row is loaded, and a new info object with
+        ' When the view is at BOF or EOF no row is current, and a new info object with
         ' default field values is returned. Callers cannot tell this apart from a row whose
         ' fields hold those defaults.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objHistJustExtrapolamentoLFFInfo
         End If
         objHistJustExtrapolamentoLFFInfo.Num_histEx = Me.Num_histEx

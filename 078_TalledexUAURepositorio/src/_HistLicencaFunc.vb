@@ -351,9 +351,9 @@ Public MustInherit Class _HistLicencaFunc
         ' A new object is built on every call and filled with copies of the current row's values.
         ' Changing it later does not change the loaded row.
         Dim objHistLicencaFuncInfo As New HistLicencaFuncInfo
-        ' EOF and BOF are both true only for an empty recordset. In that case an object with
+        ' EOF or BOF is true when there is no current row. In that case an object with
         ' nothing copied into it is returned instead of reading fields from a missing row.
-        If Not (DefaultView.EOF = True AndAlso DefaultView.BOF = True) Then
+        If Not (DefaultView.EOF = True OrElse DefaultView.BOF = True) Then
             objHistLicencaFuncInfo.NumCapRH_HLF = Me.NumCapRH_HLF
             objHistLicencaFuncInfo.NumLF_HLF = Me.NumLF_HLF
             objHistLicencaFuncInfo.Tipo_HLF = Me.Tipo_HLF

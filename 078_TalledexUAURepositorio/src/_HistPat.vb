@@ -798,9 +798,9 @@ Public MustInherit Class _HistPat
 	Public Overloads Function GetInfoData() As HistPatInfo
 		Dim objHistPatInfo As New HistPatInfo
 
-		' Fields are copied unless the view is empty (BOF and EOF both true). An empty view
-		' returns a new HistPatInfo with default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless the view has no current row (BOF or EOF true). Then a
+		' new HistPatInfo with default values is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objHistPatInfo.DataAquis_HistPat = Me.DataAquis_HistPat
 			objHistPatInfo.UsrCad_HistPat = Me.UsrCad_HistPat

@@ -869,9 +869,8 @@ Inherits SqlClientEntity
 
             Dim objHistProcContabilProuauInfo As HistProcContabilProuauInfo = New HistProcContabilProuauInfo()
 
-            ' With no current row at all, an info object with default values is returned instead
-            ' of an error.
-            If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+            ' With no current row, an info object with default values is returned instead of an error.
+            If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
                 Return objHistProcContabilProuauInfo
             End If
 			

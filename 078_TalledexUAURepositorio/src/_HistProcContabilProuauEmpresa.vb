@@ -1494,7 +1494,7 @@ End Class
 
 		Dim objHistProcContabilProuauEmpresaInfo As New HistProcContabilProuauEmpresaInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then						
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then						
 			objHistProcContabilProuauEmpresaInfo.Num_hpcpe = Me.Num_hpcpe
 			objHistProcContabilProuauEmpresaInfo.Empresa_hpcpe = Me.Empresa_hpcpe
 			objHistProcContabilProuauEmpresaInfo.Status_hpcpe = Me.Status_hpcpe

@@ -1283,10 +1283,10 @@ Public MustInherit Class _HistSincronizacaoOrcaPlan
 	Public Function GetInfoData() As HistSincronizacaoOrcaPlanInfo
 		Dim objResultadoID As New HistSincronizacaoOrcaPlanInfo()
 
-		' The fields are filled only when the view is not at both BOF and EOF. For an empty
-		' view, the returned object keeps its default values.
+		' The fields are filled only when the view is at neither BOF nor EOF. With no
+		' current row, the returned object keeps its default values.
 		If (Not Me.DefaultView.EOF _
-				OrElse (Not Me.DefaultView.BOF())) Then
+				AndAlso (Not Me.DefaultView.BOF())) Then
 
 			objResultadoID.Num_hsop = Me.Num_hsop
 			objResultadoID.Empresa_hsop = Me.Empresa_hsop

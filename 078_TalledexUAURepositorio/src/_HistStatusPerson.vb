@@ -1690,9 +1690,9 @@ Public MustInherit Class _HistStatusPerson
 	
 	    Dim objHistStatusPersonInfo As HistStatusPersonInfo = New HistStatusPersonInfo()
 
-        ' The copy is skipped only when EOF and BOF are both true, which for an ADO recordset
-        ' means no rows. In that case the returned object holds default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The copy is skipped when EOF or BOF is true, which for an ADO recordset means no
+        ' current row. In that case the returned object holds default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			                objHistStatusPersonInfo.NumProd_hst = Me.NumProd_hst
 			                objHistStatusPersonInfo.Empresa_hst = Me.Empresa_hst
 			                objHistStatusPersonInfo.NumPer_hst = Me.NumPer_hst

@@ -2315,13 +2315,12 @@ Public MustInherit Class _HistoricoAlteracaoSI
     End Sub
 
     ''' <summary>
-    ''' Always returns a new info object. It is filled only when the view is not empty, that is
-    ''' unless both EOF and BOF are set; an empty view yields an info object with every field at its
-    ''' default.
+    ''' Always returns a new info object. It is filled only when the view has a current row, that is
+    ''' unless EOF or BOF is set; otherwise it yields an info object with every field at its default.
     ''' </summary>
     Public Function GetInfoData() As HistoricoAlteracaoSIInfo
         Dim objInfo As New HistoricoAlteracaoSIInfo
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Empresa_hsi = Empresa_hsi
             objInfo.Obra_hsi = Obra_hsi
             objInfo.Prod_hsi = Prod_hsi

@@ -723,9 +723,9 @@ Public MustInherit Class _HistoricoArquivoVinculado
     Public Function GetInfoData() As HistoricoArquivoVinculadoInfo
         Dim objHistoricoArquivoVinculadoInfo As New HistoricoArquivoVinculadoInfo
 
-        ' The block runs unless the recordset is at both BOF and EOF, which ADO reports for an
-        ' empty recordset. With no rows, the info object is returned with its defaults.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The block runs unless the recordset is at BOF or EOF, which ADO reports when there
+        ' is no current row. Then the info object is returned with its defaults.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
             ' Values are read from the current row, so callers must position the cursor first,
             ' for example with Item.

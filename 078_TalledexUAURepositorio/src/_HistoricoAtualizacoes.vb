@@ -674,9 +674,9 @@ Public MustInherit Class _HistoricoAtualizacoes
 
     Public Function GetInfoData() As HistoricoAtualizacoesInfo
         Dim objInfo As New HistoricoAtualizacoesInfo()
-        ' Fields are copied unless the view is both BOF and EOF, which for an ADO recordset
-        ' means it holds no rows. In that case a default info is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' Fields are copied unless the view is at BOF or EOF, which for an ADO recordset
+        ' means it has no current row. In that case a default info is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objInfo.Num_hista = Me.Num_hista
             objInfo.Objeto_hista = Me.Objeto_hista
             objInfo.TipoAcao_hista = Me.TipoAcao_hista

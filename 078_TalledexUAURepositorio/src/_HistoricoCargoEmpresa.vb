@@ -1574,10 +1574,10 @@ Public MustInherit Class _HistoricoCargoEmpresa
   	Public Function GetInfoData() As HistoricoCargoEmpresaInfo
 		Dim objInfoData as New HistoricoCargoEmpresaInfo()
 
-		' This test is false only when BOF and EOF hold together, which an ADO recordset reports
-		' when it has no rows; a default info then comes back. A null column leaves the matching
-		' info field at its default.
-		If((Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF)) Then
+		' This test is false when BOF or EOF holds, which an ADO recordset reports when there is
+		' no current row; a default info then comes back. A null column leaves the matching info
+		' field at its default.
+		If((Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)) Then
 			objInfoData.Num_HCarEmp = Me.Num_HCarEmp
 
 			If (MyBase.IsColumnNull(ColumnNames.CodCargo_HCarEmp)) Then

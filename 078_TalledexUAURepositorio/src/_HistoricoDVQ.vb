@@ -884,14 +884,14 @@ Public MustInherit Class _HistoricoDVQ
 #Region "GetInfoData"
 
        ''' <summary>
-       ''' Copies the current row into a new info object. When the view is empty, meaning both BOF
-       ''' and EOF are set, the object comes back with every member left at its default.
+       ''' Copies the current row into a new info object. When the view has no current row,
+       ''' meaning BOF or EOF is set, the object comes back with every member left at its default.
        ''' </summary>
        Public Function GetInfoData() As HistoricoDVQInfo
 
            Dim objHistoricoDVQInfo As New HistoricoDVQInfo
 
-           If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+           If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
                objHistoricoDVQInfo.Num_hdvq = Me.Num_hdvq
                objHistoricoDVQInfo.Empresa_hdvq = Me.Empresa_hdvq
                objHistoricoDVQInfo.Obra_hdvq = Me.Obra_hdvq

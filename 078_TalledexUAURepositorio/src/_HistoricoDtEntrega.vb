@@ -852,13 +852,13 @@ Public MustInherit Class _HistoricoDtEntrega
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. The copy is skipped only when the view is at
-    ''' both EOF and BOF, which for an ADO recordset means it holds no rows. In that case the
-    ''' info comes back with nothing set.
+    ''' Copies the current row into a new info. The copy is skipped when the view is at EOF
+    ''' or BOF, which for an ADO recordset means it has no current row. In that case the info
+    ''' comes back with nothing set.
     ''' </summary>
     Public Function GetInfoData() As HistoricoDtEntregaInfo
         Dim objInfo As HistoricoDtEntregaInfo = New HistoricoDtEntregaInfo()
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Empresa_HDt = Empresa_HDt
             objInfo.Obra_HDt = Obra_HDt
             objInfo.NumOC_HDt = NumOC_HDt

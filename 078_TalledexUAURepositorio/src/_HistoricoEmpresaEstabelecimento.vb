@@ -2226,9 +2226,9 @@ End Class
 		Dim objHistoricoEmpresaEstabelecimentoInfo As HistoricoEmpresaEstabelecimentoInfo 
 		objHistoricoEmpresaEstabelecimentoInfo = New HistoricoEmpresaEstabelecimentoInfo()
 
-		' Fields are copied when either EOF or BOF is false, so only a view at both ends
-		' returns an info left at its defaults.
-		If  Me.DefaultView.EOF = False  OrElse Me.DefaultView.BOF = False  Then
+		' Fields are copied only when both EOF and BOF are false, so a view at either
+		' end returns an info left at its defaults.
+		If  Me.DefaultView.EOF = False  AndAlso Me.DefaultView.BOF = False  Then
 
 			objHistoricoEmpresaEstabelecimentoInfo.Num_HistEmpEst = Me.Num_HistEmpEst
                          

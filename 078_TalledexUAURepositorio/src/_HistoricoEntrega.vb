@@ -699,9 +699,9 @@ Public MustInherit Class _HistoricoEntrega
 
     Public Function GetInfoData() As HistoricoEntregaInfo
        Dim objHistoricoEntregaInfo As New HistoricoEntregaInfo
-       ' The block runs unless both EOF and BOF are set, which in ADO means the recordset has no
-       ' rows. With no rows, an empty info object is returned.
-       If not Me.DefaultView.EOF OrElse not Me.DefaultView.BOF Then
+       ' The block runs unless EOF or BOF is set, which in ADO means there is no current row.
+       ' With no current row, an empty info object is returned.
+       If not Me.DefaultView.EOF AndAlso not Me.DefaultView.BOF Then
           objHistoricoEntregaInfo.Empresa_Hen = Empresa_Hen
           objHistoricoEntregaInfo.NumIns_Hen = NumIns_Hen
           objHistoricoEntregaInfo.Entrega_Hen = Entrega_Hen

@@ -2062,9 +2062,9 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The copy is skipped only when BOF and EOF are
-    ''' both true, which ADO reports for an empty rowset. In that case the info comes back with
-    ''' every field at its default. A NULL column leaves the matching info property unassigned.
+    ''' Copies the current row into a new info object. The copy is skipped when BOF or EOF is true,
+    ''' which ADO reports when there is no current row. In that case the info comes back with every
+    ''' field at its default. A NULL column leaves the matching info property unassigned.
     ''' </summary>
     Public Function GetInfoData() As HistoricoFuncaoEmpresaInfo
 
@@ -2073,7 +2073,7 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
         infHistoricoFuncaoEmpresaInfo = New HistoricoFuncaoEmpresaInfo()
 
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             infHistoricoFuncaoEmpresaInfo.Num_HFunEmp = Me.Num_HFunEmp
 

@@ -1564,7 +1564,7 @@ Public MustInherit Class _HistoricoItensSolicitacao
         Dim objInfo As HistoricoItensSolicitacaoInfo
         objInfo = New HistoricoItensSolicitacaoInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Num_his = Me.Num_his
             objInfo.NumIsap_his = Me.NumIsap_his
             objInfo.DataAlt_his = Me.DataAlt_his

@@ -2954,14 +2954,14 @@ Public MustInherit Class _HistoricoJornTrabEmp
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty set the info object comes
-    ''' back with its defaults. Nullable columns that are NULL are not assigned, so the info
-    ''' object keeps its own value for them.
+    ''' Copies the current row into a new info object. With no current row the info object
+    ''' comes back with its defaults. Nullable columns that are NULL are not assigned, so
+    ''' the info object keeps its own value for them.
     ''' </summary>
     Public Function GetInfoData() As HistoricoJornTrabEmpInfo
         Dim objHistoricoJornTrabEmpInfo As HistoricoJornTrabEmpInfo = New HistoricoJornTrabEmpInfo()
-        ' EOF and BOF are both true only when the set has no rows.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             'setar valores do infoEntity com os valores dos campos mantidos no objeto
             'Atribuicao esta sendo feita usando o mapeamento da base para o objHistoricoJornTrabEmpInfo ja que elas sao iguais
             'caso a coluna nao seja identica a do objHistoricoJornTrabEmpInfo, fazer o mapeamento necessario

@@ -704,8 +704,8 @@ Public MustInherit Class _HistoricoPadrao
 
         Dim objHistoricoPadraoInfo As New HistoricoPadraoInfo
         
-        ' If the view is empty (both BOF and EOF), the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' If the view has no current row (BOF or EOF), the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		    objHistoricoPadraoInfo.Codigo_cger = Me.Codigo_cger
             If MyBase.IsColumnNull("Desc_cger") Then

@@ -669,9 +669,9 @@ Public MustInherit Class _HistoricoPadrao_PersoCap
 
     Public Function GetInfoData() As HistoricoPadrao_PersoCapInfo
 			Dim objHistoricoPadrao_PersoCapInfo as HistoricoPadrao_PersoCapInfo = New HistoricoPadrao_PersoCapInfo()
-			' EOF and BOF both true means the recordset has no rows. In that case the returned
-			' object keeps its default values and no field is read.
-			If Not(me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+			' EOF or BOF true means the recordset has no current row. In that case the
+			' returned object keeps its default values and no field is read.
+			If Not(me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 				objHistoricoPadrao_PersoCapInfo.CodigoCger_CgerPer = CodigoCger_CgerPer
 				objHistoricoPadrao_PersoCapInfo.EmpresaPer_CgerPer = EmpresaPer_CgerPer
 				objHistoricoPadrao_PersoCapInfo.CapPer_CgerPer = CapPer_CgerPer

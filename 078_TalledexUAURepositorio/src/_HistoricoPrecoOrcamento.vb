@@ -1756,13 +1756,13 @@ Public MustInherit Class _HistoricoPrecoOrcamento
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the set is empty (both BOF and EOF),
-    ''' the info is returned with its default values.
+    ''' Copies the current row into a new info object. When there is no current row (BOF or
+    ''' EOF), the info is returned with its default values.
     ''' </summary>
     Public Function GetInfoData() As HistoricoPrecoOrcamentoInfo
         Dim objHistoricoPrecoOrcamentoInfo As New HistoricoPrecoOrcamentoInfo
 
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objHistoricoPrecoOrcamentoInfo
         End If
 

@@ -1795,9 +1795,9 @@ Public MustInherit Class _HistoricoProcSuspensao
 	Public Function GetInfoData() As HistoricoProcSuspensaoInfo
 		Dim objHistoricoProcSuspensaoInfo As HistoricoProcSuspensaoInfo = New HistoricoProcSuspensaoInfo
 		
-		' The condition is false only when BOF and EOF are both true, which happens when no
-		' rows are loaded. In that case the returned Info has none of its columns set.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition is false when BOF or EOF is true, which happens when no row is
+		' current. In that case the returned Info has none of its columns set.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objHistoricoProcSuspensaoInfo.NumProce_HProcSusp = Me.NumProce_HProcSusp
 			objHistoricoProcSuspensaoInfo.NumSusp_HProcSusp = Me.NumSusp_HProcSusp
 			' When a column is null on the current row, the matching Info property is not

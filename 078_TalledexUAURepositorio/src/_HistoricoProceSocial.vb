@@ -1374,13 +1374,13 @@ Public MustInherit Class _HistoricoProceSocial
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The copy is skipped only when EOF and BOF
-    ''' are both true, which in ADO means the recordset has no current rows. In that case the
-    ''' info object is returned with its default values.
+    ''' Copies the current row into a new info object. The copy is skipped when EOF or BOF is
+    ''' true, which in ADO means the recordset has no current row. In that case the info object
+    ''' is returned with its default values.
     ''' </summary>
     Public Function GetInfoData() As HistoricoProceSocialInfo
         Dim objInfo As New HistoricoProceSocialInfo
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             ' The key is copied here, unlike in AddNew(info).
             objInfo.Num_HProce = Me.Num_HProce
             objInfo.Numero_HProce = Me.Numero_HProce

@@ -810,7 +810,7 @@ Public MustInherit Class _HistoricoProcesso
 	''' </summary>
 	Public Function GetInfoData() As HistoricoProcessoInfo
 		Dim objHistoricoProcessoInfo As New HistoricoProcessoInfo
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objHistoricoProcessoInfo.Empresa_Hpro = Me.Empresa_Hpro
 			objHistoricoProcessoInfo.Obra_Hpro = Me.Obra_Hpro
 			objHistoricoProcessoInfo.Codigo_Hpro = Me.Codigo_Hpro

@@ -4,17 +4,15 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
 #Region "GetInfoData"
     ''' <summary>
     ''' Copies the row under the cursor of DefaultView into a new HistoricoProvDescEmpInfo. It reads
-    ''' the current row only and does not move the cursor. It never returns Nothing, even for an
-    ''' empty recordset.
+    ''' the current row only and does not move the cursor. It never returns Nothing, even when there
+    ''' is no current row.
     ''' </summary>
     Public Function GetInfoData() As HistoricoProvDescEmpInfo
         Dim infoData As New HistoricoProvDescEmpInfo
 
-        ' ADO sets both EOF and BOF only when the recordset has no rows, so an empty result skips
-        ' every copy below and returns an object holding only its default values. A cursor moved
-        ' past the last row of a non-empty recordset does not meet this test, so callers must
-        ' position it on a row before calling.
-        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+        ' ADO sets EOF or BOF when there is no current row, and then every copy below is skipped
+        ' and an object holding only its default values is returned.
+        If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
             ' These columns are copied without a null check, so the code treats them as always
             ' filled for any row it reads. Moving one into the guarded block below changes its
             ' value in infoData from the getter's result to the info object's default whenever the
@@ -101,9 +99,8 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
 
         End If
 
-        ' Callers cannot tell an empty recordset from a row whose fields all equal the defaults by
-        ' the returned object alone. They need to check the recordset themselves if that
-        ' difference matters.
+        ' Callers cannot tell a missing row from a row whose fields all equal the defaults by the
+        ' returned object alone. They need to check the recordset themselves if that difference matters.
         Return infoData
     End Function
 #End Region

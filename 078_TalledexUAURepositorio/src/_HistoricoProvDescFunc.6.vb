@@ -5,18 +5,15 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
   Inherits SqlClientEntity
 
   ''' <summary>
-  ''' Copies the current row of DefaultView into a new HistoricoProvDescFuncInfo. An object is
-  ''' always returned, never Nothing. When the recordset is empty, none of its properties are
-  ''' assigned.
+  ''' Copies the current row of DefaultView into a new HistoricoProvDescFuncInfo. An object is always
+  ''' returned, never Nothing. When there is no current row, none of its properties are assigned.
   ''' </summary>
   Public Function GetInfoData() As Talledex.UAU.Repositorio.HistoricoProvDescFuncInfo
     Dim t As New Talledex.UAU.Repositorio.HistoricoProvDescFuncInfo
 
-    ' ADO reports BOF and EOF as both true only for an empty recordset, so the copy is skipped
-    ' in that case alone. A cursor that sits only at EOF, or only at BOF, still enters the block
-    ' and reads every field.
+    ' ADO reports BOF or EOF as true when there is no current row, and then the copy is skipped.
     If ( _
-      (Not Me.DefaultView.EOF) OrElse _
+      (Not Me.DefaultView.EOF) AndAlso _
       (Not Me.DefaultView.BOF)) Then
 
       ' The columns copied without a null check are treated as required. Each one is read

@@ -984,10 +984,9 @@ Public MustInherit Class _HistoricoRotinasMntBD
 			
 		Dim objHistoricoRotinasMntBDInfo As HistoricoRotinasMntBDInfo = New HistoricoRotinasMntBDInfo()
 
-		' Fields are copied unless the view is at both BOF and EOF, as when nothing is loaded.
-		' In that case the returned object keeps its default values; Nothing is never
-		' returned.
-		if not Me.DefaultView.EOF OrElse not Me.DefaultView.BOF = True Then
+		' Fields are copied unless the view is at BOF or EOF, as when no row is current. In
+		' that case the returned object keeps its default values; Nothing is never returned.
+		if not Me.DefaultView.EOF AndAlso not Me.DefaultView.BOF = True Then
 				objHistoricoRotinasMntBDInfo.NumHvbd_hrmb= Me.NumHvbd_hrmb
 				objHistoricoRotinasMntBDInfo.NomeManutencao_hrmb= Me.NomeManutencao_hrmb
 				objHistoricoRotinasMntBDInfo.StatusExecucao_hrmb= Me.StatusExecucao_hrmb

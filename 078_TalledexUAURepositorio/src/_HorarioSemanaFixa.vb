@@ -850,12 +850,12 @@ Public MustInherit Class _HorarioSemanaFixa
     End Sub
 
     ''' <summary>
-    ''' EOF and BOF together mean there are no rows, and the returned info then holds only defaults.
+    ''' EOF or BOF means there is no current row, and the returned info then holds only defaults.
     ''' For a null TipoDia_HorSF or NumJorTr_HorSF, the info property is left at its default.
     ''' </summary>
     Public Function GetInfoData() As HorarioSemanaFixaInfo
         Dim objHorarioSemanaFixaInfo As New HorarioSemanaFixaInfo()
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objHorarioSemanaFixaInfo.Num_HorSF = Me.Num_HorSF
             objHorarioSemanaFixaInfo.NumHorTr_HorSF = Me.NumHorTr_HorSF
             objHorarioSemanaFixaInfo.Dia_HorSF = Me.Dia_HorSF

@@ -1534,13 +1534,13 @@ Public MustInherit Class _HorarioTrabalho
 
 
     ''' <summary>
-    ''' Copies the current row into a new info. Data is read unless the recordset is at both BOF
-    ''' and EOF, which means empty; in that case a blank info is returned. Columns that are NULL
-    ''' in the row are left unset on the info.
+    ''' Copies the current row into a new info. Data is read unless the recordset is at BOF or
+    ''' EOF, which means no current row; in that case a blank info is returned. Columns that are
+    ''' NULL in the row are left unset on the info.
     ''' </summary>
     Public Function GetInfoData() As HorarioTrabalhoInfo
         Dim objHorarioTrabalho As HorarioTrabalhoInfo = New HorarioTrabalhoInfo()
-        If (Not DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+        If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
             objHorarioTrabalho.Num_HorTr = Num_HorTr
             If MyBase.IsColumnNull("Desc_HorTr") Then
                 MyBase.SetColumnNull("Desc_HorTr")

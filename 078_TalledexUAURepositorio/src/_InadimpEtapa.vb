@@ -1812,12 +1812,12 @@ Public MustInherit Class _InadimpEtapa
 
 #Region "C.G.T"
     ''' <summary>
-    ''' Copies the current row into a new info object. The object is returned empty only when
-    ''' EOF and BOF are both true, which is the state of an empty row set.
+    ''' Copies the current row into a new info object. The object is returned empty when EOF
+    ''' or BOF is true, which is the state with no current row.
     ''' </summary>
     Public Function GetInfoData() As InadimpEtapaInfo
         Dim objInadimpEtapaInfo As New InadimpEtapaInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInadimpEtapaInfo.NumIep_ine = Me.NumIep_ine
             objInadimpEtapaInfo.Num_ine = Me.Num_ine

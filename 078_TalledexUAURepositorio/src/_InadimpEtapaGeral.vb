@@ -1414,9 +1414,9 @@ End Sub
 Public Function GetInfoData() As InadimpEtapaGeralInfo
 Dim objInadimpEtapaGeralInfo As InadimpEtapaGeralInfo = New InadimpEtapaGeralInfo()
 
-' EOF and BOF both true means no rows are loaded. An empty info object is returned
-' instead of reading columns from a missing row.
-If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+' EOF or BOF true means no row is current. An empty info object is returned instead of
+' reading columns from a missing row.
+If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 Return objInadimpEtapaGeralInfo
 End If
 

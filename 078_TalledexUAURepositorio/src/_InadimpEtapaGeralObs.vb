@@ -1026,9 +1026,9 @@ Public MustInherit Class _InadimpEtapaGeralObs
 	Public Function GetInfoData() as InadimpEtapaGeralObsInfo
 	  dim objInadimpEtapaGeralObsInfo as new InadimpEtapaGeralObsInfo()
 
-	  ' The condition is false only when EOF and BOF are both true, as in an empty set. In that
+	  ' The condition is false when EOF or BOF is true, where there is no current row. In that
 	  ' case the returned object keeps its default field values.
-	  If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+	  If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
     		    objInadimpEtapaGeralObsInfo.NumIeg_igo =  NumIeg_igo
 

@@ -548,9 +548,9 @@ Public MustInherit Class _InadimpEtapaObs
 #Region "Brindar todas as informações necessárias sobre o objeto em capacidade virtual."
 	Public Function GetInfoData() As InadimpEtapaObsInfo
 		Dim objInadimpEtapaObsInfo As New InadimpEtapaObsInfo
-		' Fields are copied unless EOF and BOF are both set. In that case the returned object
-		' keeps its default values rather than being Nothing.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied unless EOF or BOF is set. In that case the returned object keeps
+		' its default values rather than being Nothing.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objInadimpEtapaObsInfo.NumIep_ino = Me.NumIep_ino
 			objInadimpEtapaObsInfo.NumIne_ino = Me.NumIne_ino

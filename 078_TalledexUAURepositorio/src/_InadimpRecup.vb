@@ -1766,9 +1766,9 @@ Public MustInherit Class _InadimpRecup
     Public Function GetInfoData() As InadimpRecupInfo
         Dim objInadimpRecupInfo As InadimpRecupInfo = New InadimpRecupInfo()
 
-        ' Fields are copied unless EOF and BOF are both true, which is the empty-recordset
-        ' case. With no rows, a blank InadimpRecupInfo is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied unless EOF or BOF is true, which is the case when there is no
+        ' current row. Then a blank InadimpRecupInfo is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInadimpRecupInfo.Num_iep = Num_iep
             objInadimpRecupInfo.Empresa_iep = Empresa_iep

@@ -675,9 +675,9 @@ Public MustInherit Class _InconsistenciasDeTela
 	Public Function GetInfoData() As InconsistenciasDeTelaInfo
         Dim pInconsistenciasDeTelaInfo As New InconsistenciasDeTelaInfo
 
-        ' The copy is skipped only when the view is at both EOF and BOF, which is an empty set.
+        ' The copy is skipped when the view is at EOF or BOF, where there is no current row.
         ' Otherwise the current row's values are used.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             pInconsistenciasDeTelaInfo.Campo_IDT = Campo_IDT
             pInconsistenciasDeTelaInfo.Mensagem_IDT = Mensagem_IDT

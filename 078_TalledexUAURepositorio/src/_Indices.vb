@@ -839,13 +839,12 @@ Public MustInherit Class _Indices
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new IndicesInfo. The fields are filled unless DefaultView
-    ''' is at both BOF and EOF, which is the empty case; then the info comes back with its
-    ''' default values.
+    ''' Copies the current row into a new IndicesInfo. The fields are filled unless DefaultView is at
+    ''' BOF or EOF, where there is no current row; then the info comes back with its default values.
     ''' </summary>
     Public Function GetInfoData() As IndicesInfo
         Dim info As New IndicesInfo()
-        If DefaultView.Eof = False OrElse DefaultView.Bof = False Then
+        If DefaultView.Eof = False AndAlso DefaultView.Bof = False Then
             info.Cod_idx = Me.Cod_idx
             info.Descr_idx = Me.Descr_idx
             info.Tipo_idx = Me.Tipo_idx

@@ -833,14 +833,14 @@ Public MustInherit Class _InfoUAUAgendamento
     End Sub
 
     ''' <summary>
-    ''' Builds an info object from the current row. For an empty recordset, where both BOF and
-    ''' EOF are true, the block is skipped and the object keeps its constructor defaults.
+    ''' Builds an info object from the current row. With no current row, where BOF or EOF is
+    ''' true, the block is skipped and the object keeps its constructor defaults.
     ''' </summary>
     Public Function GetInfoData() As InfoUAUAgendamentoInfo
         Dim objInfoUAUAgendamentoInfo As New InfoUAUAgendamentoInfo()
 
-        ' The condition is false only when both EOF and BOF are true.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The condition is false when EOF or BOF is true.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfoUAUAgendamentoInfo.Num_Iagd = Me.Num_Iagd
 
             ' When a column is NULL, the matching info property is not assigned, so it keeps

@@ -563,7 +563,7 @@ End Sub
 Public Function GetInfoData() As InfoUAUAtendimentoInfo
 	Dim obj As InfoUAUAtendimentoInfo = New InfoUAUAtendimentoInfo()
 
-	If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF Then
+	If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF Then
 			obj.NumIAgd_Iatd = Me.NumIAgd_Iatd
 
 		' When the category column is null, the returned object's category is left unset.

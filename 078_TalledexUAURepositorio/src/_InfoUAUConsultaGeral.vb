@@ -431,9 +431,9 @@ Public MustInherit Class _InfoUAUConsultaGeral
 
     Public Function GetInfoData() As InfoUAUConsultaGeralInfo
         Dim objInfoUAUConsultaGeralInfo As InfoUAUConsultaGeralInfo = New InfoUAUConsultaGeralInfo
-        ' Fields are read unless EOF and BOF are both set, which in ADO means the recordset
-        ' has no rows. In that case the info is returned with none of its key values filled.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read unless EOF or BOF is set, which in ADO means there is no current
+        ' row. In that case the info is returned with none of its key values filled.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfoUAUConsultaGeralInfo.NumCgr_Icons = Me.NumCgr_Icons
             objInfoUAUConsultaGeralInfo.IntExtCgr_Icons = Me.IntExtCgr_Icons
             objInfoUAUConsultaGeralInfo.NumIAgd_Icons = Me.NumIAgd_Icons

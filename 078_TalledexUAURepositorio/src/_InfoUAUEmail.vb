@@ -684,14 +684,13 @@ Public MustInherit Class _InfoUAUEmail
 	End Sub
 
 	''' <summary>
-	''' An empty recordset (both BOF and EOF) returns a new object with default values and no
-	''' data copied. Null optional columns leave the matching field of the returned object
-	''' unassigned.
+	''' With no current row (BOF or EOF) a new object with default values and no data copied is
+	''' returned. Null optional columns leave the matching field of the returned object unassigned.
 	''' </summary>
 	Public Function GetInfoData() As InfoUAUEmailInfo
 		Dim objInfoUAUEmailInfo As New InfoUAUEmailInfo
 
-		If Not (CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF) Then
+		If Not (CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF) Then
 			
 			objInfoUAUEmailInfo.NumIAgd_Imail = Me.NumIAgd_Imail
 			If IsColumnNull("Assunto_Imail") Then

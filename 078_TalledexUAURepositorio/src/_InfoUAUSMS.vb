@@ -1117,7 +1117,7 @@ End Sub
 		' The fields are copied only when a current row exists. Otherwise the returned object
 		' keeps its defaults. Phone fields that are null in the row are left unset on the
 		' returned object.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 		infoUAUSMSInfo.NumIAgd_Isms = Me.NumIAgd_Isms
 		infoUAUSMSInfo.Mensagem_psms = Me.Mensagem_psms
 		infoUAUSMSInfo.DataHoraEnvio_psms = Me.DataHoraEnvio_psms

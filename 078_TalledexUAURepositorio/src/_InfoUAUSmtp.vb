@@ -1349,9 +1349,9 @@ Public MustInherit Class _InfoUAUSmtp
 	''' </summary>
 	Public Function GetInfoData() As InfoUAUSmtpInfo
 		Dim objInfo As InfoUAUSmtpInfo = New InfoUAUSmtpInfo()
-		' This is false only when EOF and BOF are both set, which is the empty-recordset case. The
-		' info object is then returned with its defaults and Num_Iuausmtp unset.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' This is false when EOF or BOF is set, which is the case when there is no current row.
+		' The info object is then returned with its defaults and Num_Iuausmtp unset.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInfo.Num_Iuausmtp = Me.Num_Iuausmtp
 			' A null column leaves the matching info property at its default. UsarSSL, TipoEnvio
 			' and Remetente below are copied without a null check.

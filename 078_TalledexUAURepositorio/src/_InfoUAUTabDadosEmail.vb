@@ -445,9 +445,9 @@ Public MustInherit Class _InfoUAUTabDadosEmail : Inherits SqlClientEntity
 
     Public Function GetInfoData() As InfoUAUTabDadosEmailInfo
         Dim objInfo As New InfoUAUTabDadosEmailInfo()
-        ' An empty recordset, where EOF and BOF are both true, returns an info object with no
-        ' fields set.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' With no current row, where EOF or BOF is true, an info object with no fields set is
+        ' returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.NumIagd_ITabCons = Me.NumIagd_ITabCons
             objInfo.Num_ITabcons = Me.Num_ITabcons
             objInfo.Coluna_ITabCons = Me.Coluna_ITabCons

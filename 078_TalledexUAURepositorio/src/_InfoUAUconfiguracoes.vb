@@ -948,9 +948,9 @@ Public MustInherit Class _InfoUAUconfiguracoes
 
         Dim objInfoUAUconfiguracoesInfo As New InfoUAUconfiguracoesInfo
 
-        ' This is false only when the view is both BOF and EOF, as for an empty set. In that case
-        ' a blank Info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the view is at BOF or EOF, where there is no current row. In that
+        ' case a blank Info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInfoUAUconfiguracoesInfo.Remetente_IuauConf = Me.Remetente_IuauConf
 

@@ -1094,13 +1094,13 @@ Public Sub Delete ( objInformacaoTerceiroInfo As InformacaoTerceiroInfo)
 End Sub
 
 ''' <summary>
-''' Returns an empty InformacaoTerceiroInfo when the recordset has no rows (BOF and EOF both
-''' true). Otherwise it copies the current row.
+''' Returns an empty InformacaoTerceiroInfo when the recordset has no current row (BOF or
+''' EOF true). Otherwise it copies the current row.
 ''' </summary>
 Public Function GetInfoData() As InformacaoTerceiroInfo
 	Dim objInformacaoTerceiroInfo As New InformacaoTerceiroInfo()
 	
-	If Not (CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF) Then
+	If Not (CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF) Then
 	   
 		objInformacaoTerceiroInfo.Num_InfoTer = Num_InfoTer
 		objInformacaoTerceiroInfo.CodTerc_InfoTer = CodTerc_InfoTer

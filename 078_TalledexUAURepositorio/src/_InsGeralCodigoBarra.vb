@@ -530,9 +530,9 @@ Public MustInherit Class _InsGeralCodigoBarra
     Public Function GetInfoData() As InsGeralCodigoBarraInfo
         Dim Info As New InsGeralCodigoBarraInfo
 
-        ' A blank Info is returned only when both EOF and BOF are true, that is, when the
-        ' recordset is empty. Otherwise the current row is copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' A blank Info is returned when EOF or BOF is true, that is, when there is no
+        ' current row. Otherwise the current row is copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             Info.CodIns_InsBarra = Me.CodIns_InsBarra
             Info.CodMarca_InsBarra = Me.CodMarca_InsBarra
             if MyBase.IsColumnNull("CodigoBarra_InsBarra") Then MyBase.SetColumnNull("CodigoBarra_InsBarra") else Info.CodigoBarra_InsBarra = Me.CodigoBarra_InsBarra

@@ -1636,14 +1636,14 @@ Public MustInherit Class _InsVinculo
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. If the entity has no rows, both EOF and BOF
-    ''' are true and an empty info object is returned.
+    ''' Copies the current row into a new info object. If the entity has no current row, EOF or
+    ''' BOF is true and an empty info object is returned.
     ''' </summary>
     Public Function GetInfoData() As InsVinculoInfo
 
     Dim objInsVinculoInfo As new InsVinculoInfo
 
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objInsVinculoInfo.Empresa_iv = Me.Empresa_iv
             objInsVinculoInfo.Obra_iv = Me.Obra_iv
             objInsVinculoInfo.CodIns_Iv = Me.CodIns_Iv

@@ -1364,9 +1364,9 @@ Public MustInherit Class _InsalubAposentFunc
    	Public Function GetInfoData() As InsalubAposentFuncInfo
 
 		Dim objInsalubAposentFuncInfo AS New InsalubAposentFuncInfo()
-		' Fields are copied unless the view is at both BOF and EOF, as with an empty set. In
-		' that case the info is returned with its defaults.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Fields are copied unless the view is at BOF or EOF, where there is no current row.
+		' In that case the info is returned with its defaults.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objInsalubAposentFuncInfo.Num_InsApFunc = Me.Num_InsApFunc
 			objInsalubAposentFuncInfo.DataInicio_InsApFunc = Me.DataInicio_InsApFunc
 

@@ -717,15 +717,14 @@ Public MustInherit Class _InstrutorTreinamento
 
 
     ''' <summary>
-    ''' Copies the current row into a new info object. The copy is skipped only when EOF and BOF are
-    ''' both true, which means the recordset is empty. In that case the object comes back with its
-    ''' default values.
+    ''' Copies the current row into a new info object. The copy is skipped when EOF or BOF is true,
+    ''' which means there is no current row. In that case the object comes back with its default values.
     ''' </summary>
     Public Function GetInfoData() As InstrutorTreinamentoInfo
 
         Dim objInstrutorTreinamentoInfo As InstrutorTreinamentoInfo = New InstrutorTreinamentoInfo
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
              
             objInstrutorTreinamentoInfo.Emp_InstTr = Me.Emp_InstTr
 

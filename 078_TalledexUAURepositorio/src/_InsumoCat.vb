@@ -416,9 +416,9 @@ Partial Public MustInherit Class _InsumoCat
 	Public Function GetInfoData() As InsumoCatInfo
 		Dim objInsumoCatInfo as InsumoCatInfo = New InsumoCatInfo()
 		
-		' Fields are copied unless both EOF and BOF are set, which means the view has no rows. In
+		' Fields are copied unless EOF or BOF is set, which means the view has no current row. In
 		' that case an empty InsumoCatInfo is returned.
-		If(Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then			
+		If(Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then			
 			
 			objInsumoCatInfo.CodIns_ci = CodIns_ci
 			objInsumoCatInfo.CodCat_ci = CodCat_ci

@@ -710,9 +710,9 @@ Public MustInherit Class _InsumoFechado
 
     Public Function GetInfoData() As InsumoFechadoInfo
         Dim objInsumoFechado As InsumoFechadoInfo = New InsumoFechadoInfo()
-        ' EOF and BOF both true means the recordset has no rows. In that case the returned
-        ' object keeps only default values and no field is read.
-        If Not (Me.DefaultView.EOF = True And Me.DefaultView.BOF = True) Then
+        ' EOF or BOF true means the recordset has no current row. In that case the
+        ' returned object keeps only default values and no field is read.
+        If Not (Me.DefaultView.EOF = True Or Me.DefaultView.BOF = True) Then
             objInsumoFechado.Empresa_if = Empresa_if
             objInsumoFechado.Obra_if = Obra_if
             objInsumoFechado.MesVo_if = MesVo_if

@@ -2078,10 +2078,9 @@ Public MustInherit Class _InsumoMes
 	''' </summary>
     Public Function GetInfoData() As InsumoMesInfo
 		Dim objInfo As New InsumoMesInfo()
-		' EOF and BOF together mean there are no rows, and then an empty info is returned.
-		' Otherwise the current row is copied, and any null optional column is left unassigned on
-		' the info.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' EOF or BOF means there is no current row, and then an empty info is returned. Otherwise
+		' the current row is copied, and any null optional column is left unassigned on the info.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 			objInfo.Empresa_insm = Empresa_insm
 			objInfo.Obra_insm = Obra_insm

@@ -825,9 +825,9 @@ Public MustInherit Class _InsumoMesDesc
 	''' </summary>
 	Public Function GetInfoData() As InsumoMesDescInfo
 		Dim objInsumoMesDescInfo As InsumoMesDescInfo = New InsumoMesDescInfo()
-		' Data is copied unless the recordset is at both BOF and EOF, which ADO reports for an
-		' empty recordset. In that case a blank info object is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' Data is copied unless the recordset is at BOF or EOF, which ADO reports when there
+		' is no current row. In that case a blank info object is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInsumoMesDescInfo.Empresa_Idesc = Me.Empresa_Idesc
 			objInsumoMesDescInfo.Obra_IDesc = Me.Obra_IDesc
 			objInsumoMesDescInfo.InsumoPl_IDesc = Me.InsumoPl_IDesc

@@ -1376,12 +1376,12 @@ Public MustInherit Class _InsumoOrcaDesconto
 #End Region
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is empty (EOF and BOF both
+    ''' Copies the current row into a new info object. When there is no current row (EOF or BOF
     ''' true) the fields are not read, and a fresh object with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As InsumoOrcaDescontoInfo
         Dim loInsumoOrcaDescontoInfo As New InsumoOrcaDescontoInfo()
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return loInsumoOrcaDescontoInfo
         End If
         loInsumoOrcaDescontoInfo.Num_ciod = Me.Num_ciod

@@ -639,9 +639,9 @@ Public MustInherit Class _InsumoOrcaGe
 #Region "GetInfoData"
 	Public Function GetInfoData() As InsumoOrcaGeInfo
 		Dim objInsumoOrcaGeInfo As InsumoOrcaGeInfo = New InsumoOrcaGeInfo
-        ' When both EOF and BOF are set, as on an empty set, the new object is returned with none
-        ' of its fields copied.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' When EOF or BOF is set, as with no current row, the new object is returned with none of
+        ' its fields copied.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objInsumoOrcaGeInfo.Empresa_insO = Me.Empresa_insO
             objInsumoOrcaGeInfo.Obra_insO = Me.Obra_insO
             objInsumoOrcaGeInfo.CodOrc_insO = Me.CodOrc_insO

@@ -2979,9 +2979,9 @@ End Sub
     ''' </summary>
     Public Function GetInfoData() As InsumosInfo
         Dim RetInfoInsumos As New InsumosInfo
-        ' The test is false only when EOF and BOF both hold, which in ADO means the recordset has
-        ' no rows. In that case an InsumosInfo with nothing assigned is returned, not Nothing.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The test is false when EOF or BOF holds, which in ADO means there is no current row. In
+        ' that case an InsumosInfo with nothing assigned is returned, not Nothing.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             With RetInfoInsumos
 
                 .Empresa_ins = Me.Empresa_ins

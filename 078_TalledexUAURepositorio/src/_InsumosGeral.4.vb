@@ -433,11 +433,10 @@ Partial Public MustInherit Class _InsumosGeral
     Public Function GetInfoData() As InsumosGeralInfo
         Dim objInsumosGeralInfo As New InsumosGeralInfo
 
-        ' The condition is false only when the view is both at BOF and at EOF, which is how an
-        ' empty view reads. In that case an empty InsumosGeralInfo is returned with every
-        ' field at its default. When the condition holds, the fields are read from whatever
-        ' row is current.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when the view is at BOF or at EOF, where there is no current
+        ' row. In that case an empty InsumosGeralInfo is returned with every field at its
+        ' default. When the condition holds, the fields are read from the current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Cod_ins is copied without a null check. The current row is expected to always
             ' carry its key.
             objInsumosGeralInfo.Cod_ins = Me.Cod_ins

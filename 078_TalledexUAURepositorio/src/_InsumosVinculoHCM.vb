@@ -2020,9 +2020,9 @@ Public MustInherit Class _InsumosVinculoHCM
     ''' </summary>
     Public Function GetInfoData() As InsumosVinculoHCMInfo
         Dim objTmpInsumosVinculoHCMInfo As New InsumosVinculoHCMInfo()
-        ' With OrElse this is false only when the view is at BOF and at EOF together, which is the
-        ' empty recordset. In that case an info object with default members is returned.
-        If (Not DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+        ' With AndAlso this is false when the view is at BOF or at EOF, where there is no current
+        ' row. In that case an info object with default members is returned.
+        If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
             objTmpInsumosVinculoHCMInfo.Num_ivh = Me.Num_ivh
             objTmpInsumosVinculoHCMInfo.CodCifHCM_ivh = Me.CodCifHCM_ivh
             objTmpInsumosVinculoHCMInfo.CodInsPL_ivh = Me.CodInsPL_ivh

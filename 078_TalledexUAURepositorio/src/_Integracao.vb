@@ -609,9 +609,9 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
 		objIntegracaoInfo = New IntegracaoInfo
 
-		' The fields are copied unless the view is both EOF and BOF, which means no rows. An empty
-		' result returns a blank IntegracaoInfo.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied unless the view is at EOF or BOF, which means no current row. Then
+		' a blank IntegracaoInfo is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objIntegracaoInfo.Num_int = Me.Num_int
 			objIntegracaoInfo.Nome_int = Me.Nome_int

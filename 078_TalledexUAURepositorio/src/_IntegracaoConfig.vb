@@ -1189,9 +1189,9 @@ End Sub
 Public Function GetInfoData() As IntegracaoConfigInfo
 	Dim objIntegracaoConfig As IntegracaoConfigInfo = New IntegracaoConfigInfo
 
-	' The fields are copied unless the view is at both BOF and EOF. Otherwise the caller gets
-	' an info object with default values.
-	If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+	' The fields are copied unless the view is at BOF or EOF. Otherwise the caller gets an
+	' info object with default values.
+	If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
 		objIntegracaoConfig.Num_intc = Num_intc
 		objIntegracaoConfig.NumInt_intc = NumInt_intc

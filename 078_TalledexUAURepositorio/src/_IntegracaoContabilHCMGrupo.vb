@@ -1005,7 +1005,7 @@ End Sub
 	''' </summary>
 	Public Function GetInfoData() As IntegracaoContabilHCMGrupoInfo
 		Dim objIntegracaoContabilHCMGrupoInfo As IntegracaoContabilHCMGrupoInfo = New IntegracaoContabilHCMGrupoInfo()
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then       
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then       
 			objIntegracaoContabilHCMGrupoInfo.Num_ichg = Me.Num_ichg
 			objIntegracaoContabilHCMGrupoInfo.NumIch_ichg = Me.NumIch_ichg
 			objIntegracaoContabilHCMGrupoInfo.Campo_ichg = Me.Campo_ichg

@@ -936,9 +936,9 @@ Public MustInherit Class _IntegracaoProcessoPagtoHCM
 		''' </summary>
 		Public Function GetInfoData() As IntegracaoProcessoPagtoHCMInfo
 			Dim objIntegracaoProcessoPagtoHCMInfo As New IntegracaoProcessoPagtoHCMInfo
-			' The block is skipped only when Eof and Bof are both true, which is the empty set.
-			' The info object then comes back with every field at its default.
-			If (not Me.DefaultView.Eof) OrElse (not Me.DefaultView.Bof) Then
+			' The block is skipped when Eof or Bof is true, where there is no current row. The
+			' info object then comes back with every field at its default.
+			If (not Me.DefaultView.Eof) AndAlso (not Me.DefaultView.Bof) Then
 				objIntegracaoProcessoPagtoHCMInfo.Num_iph = Me.Num_iph
 				objIntegracaoProcessoPagtoHCMInfo.CodCifHCM_iph = Me.CodCifHCM_iph
 				' For a null column the info field is not assigned and keeps its own default.

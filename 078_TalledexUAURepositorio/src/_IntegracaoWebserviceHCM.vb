@@ -695,9 +695,9 @@ Public MustInherit Class _IntegracaoWebserviceHCM
 
         Dim objIntegracaoWebserviceHCMInfo As IntegracaoWebserviceHCMInfo = New IntegracaoWebserviceHCMInfo()
 
-        ' Fields are read unless BOF and EOF are both true, which is the empty case. In that
+        ' Fields are read unless BOF or EOF is true, where there is no current row. In that
         ' case a new info with default values is returned rather than Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objIntegracaoWebserviceHCMInfo.Num_iwh = Num_iwh
             objIntegracaoWebserviceHCMInfo.UrlWebService_iwh = UrlWebService_iwh

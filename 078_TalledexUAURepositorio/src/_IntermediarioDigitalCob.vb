@@ -1874,9 +1874,9 @@ Public MustInherit Class _IntermediarioDigitalCob
 
 		Dim objIntermediarioDigitalCobInfo As New IntermediarioDigitalCobInfo()
 
-		' The copy is skipped only when the recordset is at both EOF and BOF, which is the
-		' empty case. The info is then returned with default values.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The copy is skipped when the recordset is at EOF or BOF, where there is no
+		' current row. The info is then returned with default values.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objIntermediarioDigitalCobInfo.Id_idc = Id_idc
 			objIntermediarioDigitalCobInfo.Empresa_pcb = Empresa_pcb
 			objIntermediarioDigitalCobInfo.Num_pcb = Num_pcb

@@ -763,9 +763,9 @@ Public MustInherit Class _IntermediarioDigitalCobCredenciamento
 
 		Dim objIntermediarioDigitalCobCredenciamentoInfo As IntermediarioDigitalCobCredenciamentoInfo = New IntermediarioDigitalCobCredenciamentoInfo()
 
-		' This is false only when both EOF and BOF are set, which is the case for an empty
-		' recordset. In that case the info object is returned with nothing filled.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This is false when EOF or BOF is set, which is the case when there is no current
+		' row. In that case the info object is returned with nothing filled.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			'carrega objeto com os valores do campo
 			objIntermediarioDigitalCobCredenciamentoInfo.Id_idcc = Me.Id_idcc

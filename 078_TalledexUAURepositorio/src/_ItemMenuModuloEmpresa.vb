@@ -418,9 +418,9 @@ Public MustInherit Class _ItemMenuModuloEmpresa
 	
 	Public Function GetInfoData() As ItemMenuModuloEmpresaInfo
 		Dim objItemMenuModuloEmpresaInfo As New ItemMenuModuloEmpresaInfo
-		' Fields are copied unless the recordset is both at BOF and EOF, which is the empty
-		' case. An empty recordset yields an info object with default values.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' Fields are copied unless the recordset is at BOF or EOF, where there is no
+		' current row. Then an info object with default values is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objItemMenuModuloEmpresaInfo.NumMod_ItemMnuModEmp = NumMod_ItemMnuModEmp
 			objItemMenuModuloEmpresaInfo.NomeMenuPai_ItemMnuModEmp = NomeMenuPai_ItemMnuModEmp
 			objItemMenuModuloEmpresaInfo.NomeMenu_ItemMnuModEmp = NomeMenu_ItemMnuModEmp

@@ -931,9 +931,9 @@ Public MustInherit Class _ItemPedProcesso
 	Public Function GetInfoData() As ItemPedProcessoInfo
 		Dim objItemPedProcessoInfo As New ItemPedProcessoInfo
 
-		' The condition is false only when BOF and EOF are both true, which happens with an
-		' empty recordset. In that case an Info with its default values is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The condition is false when BOF or EOF is true, which happens when there is no
+		' current row. In that case an Info with its default values is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objItemPedProcessoInfo.Empresa_ItemProc = Empresa_ItemProc
 			objItemPedProcessoInfo.Obra_ItemProc = Obra_ItemProc
 			objItemPedProcessoInfo.Insumo_ItemProc = Insumo_ItemProc

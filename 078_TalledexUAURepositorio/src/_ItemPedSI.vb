@@ -2148,14 +2148,13 @@ End Function
 
 
 	''' <summary>
-	''' When the recordset is empty (EOF and BOF both true), the returned object has only default
-	''' values. Callers cannot tell an empty result from a row of defaults by the return value
-	''' alone.
+	''' When the recordset has no current row (EOF or BOF true), the returned object has only default
+	''' values. Callers cannot tell that result from a row of defaults by the return value alone.
 	''' </summary>
 	Public Function GetInfoData() as ItemPedSIInfo
 		Dim objItemPedSIInfo As ItemPedSIInfo = New ItemPedSIInfo()
 		
-		If Not (Me.DefaultView.EOF and Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF or Me.DefaultView.BOF) Then
 
 			objItemPedSIInfo.Empresa_pedsi = Me.Empresa_pedsi
 		

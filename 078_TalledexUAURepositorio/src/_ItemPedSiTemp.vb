@@ -1919,15 +1919,15 @@ Public MustInherit Class _ItemPedSiTemp
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. A recordset with no rows, where EOF and
-    ''' BOF are both true, yields an info object with every field at its default. That means
-    ''' Nothing text, zero numbers and an unset DateTime, which ValidaDadosNotNull would reject.
+    ''' Copies the current row into a new info object. With no current row, where EOF or BOF is
+    ''' true, it yields an info object with every field at its default. That means Nothing text,
+    ''' zero numbers and an unset DateTime, which ValidaDadosNotNull would reject.
     ''' </summary>
     Public Function GetInfoData () As ItemPedSiTempInfo
 
         Dim objItemPedSiTempInfo As New ItemPedSiTempInfo()
 
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objItemPedSiTempInfo.Empresa_Tmp = Me.Empresa_Tmp
             objItemPedSiTempInfo.Obra_Tmp = Me.Obra_Tmp
             objItemPedSiTempInfo.Item_Tmp = Me.Item_Tmp

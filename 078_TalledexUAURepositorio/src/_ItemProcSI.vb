@@ -2536,9 +2536,10 @@ Public MustInherit Class _ItemProcSI
 
         Dim objItemProcSIInfo As New ItemProcSIInfo
 
-        ' The block is skipped only when EOF and BOF both hold, which is the case for an empty
-        ' set. The returned info then has none of its fields assigned.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The block is skipped when there is no current row, that is, when EOF or BOF is set,
+        ' as on an empty set or past the last row. The returned info then has none of its
+        ' fields assigned.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             objItemProcSIInfo.Empresa_itsi = Me.Empresa_itsi
             objItemProcSIInfo.Obra_itsi = Me.Obra_itsi
             objItemProcSIInfo.NumProc_itsi = Me.NumProc_itsi

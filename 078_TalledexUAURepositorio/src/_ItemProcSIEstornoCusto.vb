@@ -2691,9 +2691,9 @@ Public MustInherit Class _ItemProcSIEstornoCusto
 	Public Function GetInfoData() As ItemProcSIEstornoCustoInfo
 		Dim objInfo As New ItemProcSIEstornoCustoInfo
 
-		' An empty set has both EOF and BOF true. In that case the Info comes back with every
-		' field at its default.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' With no current row, EOF or BOF is true (an empty set has both). In that case the
+		' Info comes back with every field at its default.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Empresa_itest = Me.Empresa_itest
 			objInfo.Obra_itest = Me.Obra_itest
 			objInfo.Item_itest = Me.Item_itest

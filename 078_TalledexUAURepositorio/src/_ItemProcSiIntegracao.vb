@@ -2043,9 +2043,10 @@ Public MustInherit Class _ItemProcSiIntegracao : Inherits SqlClientEntity
     ''' </summary>
     Public Function GetInfoData() As ItemProcSiIntegracaoInfo
         Dim objItemProcSiIntegracaoInfo As New ItemProcSiIntegracaoInfo
-        ' Fields are copied unless the view is at both BOF and EOF, which in ADO means there
-        ' are no rows. In that case an info object holding only default values is returned.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise an info object holding only default values is
+        ' returned.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objItemProcSiIntegracaoInfo.Empresa_itsi = Me.Empresa_itsi
             objItemProcSiIntegracaoInfo.NumProc_itsi = Me.NumProc_itsi
             objItemProcSiIntegracaoInfo.Obra_itsi = Me.Obra_itsi

@@ -704,10 +704,9 @@ Public MustInherit Class _ItensContEstPl
 
         Dim objItensContEstPl As New ItensContEstPlInfo()
 
-        ' The test is false only when BOF and EOF are both set, which ADO reports for a recordset
-        ' with no rows. In that case nothing is copied and the newly constructed Info object is
-        ' returned as built.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test is false when there is no current row, that is, when EOF or BOF is set. In
+        ' that case nothing is copied and the newly constructed Info object is returned as built.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objItensContEstPl.Empresa_icep = Me.Empresa_icep
             objItensContEstPl.Obra_icep = Me.Obra_icep
             objItensContEstPl.Item_icep = Me.Item_icep

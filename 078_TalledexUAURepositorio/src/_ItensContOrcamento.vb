@@ -1104,10 +1104,10 @@ Public MustInherit Class _ItensContOrcamento
 	Public Function GetInfoData() As ItensContOrcamentoInfo
 
 		Dim objInfo As New ItensContOrcamentoInfo()
-		' The condition is false only when BOF and EOF are both true, which means the recordset
-		' has no rows. In that case a blank info object with default values is returned instead of
-		' failing on the field reads.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The condition is false when there is no current row, that is, when EOF or BOF is set. In
+		' that case a blank info object with default values is returned instead of failing on the
+		' field reads.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Empresa_icorc = Me.Empresa_icorc
 			objInfo.Obra_icorc = Me.Obra_icorc
 			objInfo.NumOrca_icorc = Me.NumOrca_icorc

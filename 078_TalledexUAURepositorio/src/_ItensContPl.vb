@@ -634,10 +634,9 @@ Public MustInherit Class _ItensContPl
 
     Public Function GetInfoData() As ItensContPlInfo
         Dim objItensContPlInfo As ItensContPlInfo = New ItensContPlInfo()
-        ' The condition is false only when both BOF and EOF are set, which ADO reports for a
-        ' set with no rows. In that case the info comes back with no field copied from the
-        ' recordset.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The condition is false when there is no current row, that is, when EOF or BOF is
+        ' set. In that case the info comes back with no field copied from the recordset.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objItensContPlInfo.Empresa_icp = Me.Empresa_icp
             objItensContPlInfo.Obra_icp = Me.Obra_icp
             objItensContPlInfo.Item_icp = Me.Item_icp

@@ -1412,9 +1412,9 @@ Public MustInherit Class _ItensContSi
         Dim objetoRetorno As ItensContSiInfo
         objetoRetorno = New ItensContSiInfo
 
-        ' This test is false only when both EOF and BOF are set, i.e. there are no rows. In that
-        ' case a default ItensContSiInfo is returned with nothing copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This test is false when there is no current row, that is, when EOF or BOF is set. In
+        ' that case a default ItensContSiInfo is returned with nothing copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objetoRetorno.Empresa_ItSi = Empresa_ItSi
             objetoRetorno.Contrato_ItSi = Contrato_ItSi
             objetoRetorno.Item_ItSi = Item_ItSi

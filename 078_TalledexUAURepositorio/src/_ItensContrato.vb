@@ -2374,9 +2374,10 @@ Inherits SqlClientEntity
 
 		Dim retornoInfo As New ItensContratoInfo()
 
-		' Only an empty view, with BOF and EOF both set, skips the copy. In that case the result
-		' is an info object with every field at its default.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' The copy is skipped when there is no current row, that is, when EOF or BOF is set, as
+		' on an empty view. In that case the result is an info object with every field at its
+		' default.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 			retornoInfo.Empresa_itens = Me.Empresa_itens
 			retornoInfo.Contrato_itens = Me.Contrato_itens

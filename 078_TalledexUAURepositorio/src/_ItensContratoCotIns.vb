@@ -1448,9 +1448,9 @@ Public MustInherit Class _ItensContratoCotIns
 
 	Public Function GetInfoData() As ItensContratoCotInsInfo
 		Dim objItensContratoCotInsInfo As New ItensContratoCotInsInfo()
-		' An object with default values is returned only when the view is at both BOF and EOF,
-		' which is the case for an empty set.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' An object with default values is returned when there is no current row, that is,
+		' when the view is at BOF or EOF, as with an empty set.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objItensContratoCotInsInfo.Empresa_ItContCot = Me.Empresa_ItContCot
 			objItensContratoCotInsInfo.Cotacao_ItContCot = Me.Cotacao_ItContCot
 			objItensContratoCotInsInfo.NumSimu_ItContCot = Me.NumSimu_ItContCot

@@ -954,9 +954,9 @@ Public MustInherit Class _ItensContratoHist
     Public Function GetInfoData() As ItensContratoHistInfo
         Dim objItensContratoHistInfo As New ItensContratoHistInfo
 
-        ' When BOF and EOF are both true, which in ADO means the set is empty, nothing is copied
-        ' and an Info object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' When BOF or EOF is true, there is no current row: nothing is copied and an Info object
+        ' with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                                                                                 objItensContratoHistInfo.Empresa_itensHist = Empresa_itensHist
                                                                                 objItensContratoHistInfo.Contrato_itensHist = Contrato_itensHist
                                                                                 objItensContratoHistInfo.NumHist_itenshist = NumHist_itenshist

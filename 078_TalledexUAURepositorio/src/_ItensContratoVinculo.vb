@@ -1437,9 +1437,9 @@ Public MustInherit Class _ItensContratoVinculo
 
         Dim objItensContratoVinculoInfo As ItensContratoVinculoInfo = New ItensContratoVinculoInfo
 
-        ' This is false only when BOF and EOF are both true, that is, when the recordset is
-        ' empty. In that case a blank info is returned.
-        If (Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)) Then
+        ' This is false when there is no current row, that is, when EOF or BOF is set. In
+        ' that case a blank info is returned.
+        If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
             objItensContratoVinculoInfo.Num_icv = Me.Num_icv
             ' A null column is left unset on the info, so the info keeps its own default for
             ' that column.

@@ -1531,9 +1531,9 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 	Public Function GetInfoData() As ItensControleFisicoOrcamentoInfo
 
 		Dim objItensControleFisicoOrcamentoInfo As New ItensControleFisicoOrcamentoInfo()
-		' This is false only when both BOF and EOF are set, which means no rows are loaded. In
-		' that case the info comes back with every field at its default value.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then 
+		' This is false when there is no current row, that is, when EOF or BOF is set. In that
+		' case the info comes back with every field at its default value.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then 
 		objItensControleFisicoOrcamentoInfo.Num_icfo = Me.Num_icfo
 		' For a column that is null in the row, the matching info field is left at its default,
 		' and no value is read through the typed property.

@@ -2082,7 +2082,7 @@ Public MustInherit Class _ItensCotComparativos_temp
         ' Copia os valores para o info.
         '		
         ' *******************************************************************************
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objItensCotComparativos_tempInfo.Num_CompTemp = Me.Num_CompTemp
             objItensCotComparativos_tempInfo.Empresa_CompTemp = Me.Empresa_CompTemp

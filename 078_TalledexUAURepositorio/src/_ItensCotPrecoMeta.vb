@@ -525,9 +525,9 @@ Public MustInherit Class _ItensCotPrecoMeta
 	Public Function GetInfoData() As ItensCotPrecoMetaInfo
 
 		Dim objItensCotPrecoMetaInfo As New ItensCotPrecoMetaInfo()
-		' The fields are copied unless both BOF and EOF are set, that is, unless the recordset
-		' is empty. In that case the returned Info keeps its default values.
-		If (Not MyBase.DefaultView.EOF) OrElse (Not MyBase.DefaultView.BOF) Then
+		' The fields are copied only when there is a current row, that is, when neither BOF
+		' nor EOF is set. Otherwise the returned Info keeps its default values.
+		If (Not MyBase.DefaultView.EOF) AndAlso (Not MyBase.DefaultView.BOF) Then
 			objItensCotPrecoMetaInfo.Empresa_ItCotMeta = Me.Empresa_ItCotMeta
 			objItensCotPrecoMetaInfo.NumCot_ItCotMeta = Me.NumCot_ItCotMeta
 			objItensCotPrecoMetaInfo.NumPrecoMeta_ItCotMeta = Me.NumPrecoMeta_ItCotMeta

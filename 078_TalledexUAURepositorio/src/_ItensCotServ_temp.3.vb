@@ -475,9 +475,9 @@ objItensCotServ_tempInfoFilter.Serv_ServTemp = objItensCotServ_tempInfo.Serv_Ser
 
 		Dim objItensCotServ_tempInfo As New ItensCotServ_tempInfo()
 
-		' The row is read unless EOF and BOF are both true, which is the empty-recordset case. In
-		' that case a fresh info object with nothing assigned is returned.
-		If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+		' The row is read only when there is a current row, that is, when neither EOF nor BOF is
+		' true. Otherwise a fresh info object with nothing assigned is returned.
+		If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 
 				objItensCotServ_tempInfo.Empresa_ServTemp = Me.Empresa_ServTemp
 				objItensCotServ_tempInfo.Obra_ServTemp = Me.Obra_ServTemp

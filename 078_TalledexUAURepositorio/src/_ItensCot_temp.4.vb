@@ -68,9 +68,9 @@ Partial Public MustInherit Class _ItensCot_temp
     Public Function GetInfoData() As ItensCot_tempInfo
 
         Dim objItensCot_temp As ItensCot_tempInfo = New ItensCot_tempInfo
-        ' EOF and BOF both true means the recordset has no rows. In that case an info object with
-        ' default field values is returned, never Nothing.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' EOF or BOF true means there is no current row. In that case an info object with default
+        ' field values is returned, never Nothing.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objItensCot_temp.Empresa_temp = Me.Empresa_temp
             objItensCot_temp.Obra_temp = Me.Obra_temp
             objItensCot_temp.Cotacao_temp = Me.Cotacao_temp

@@ -747,9 +747,9 @@ Public MustInherit Class _ItensCotaNet_temp
 
         Dim objItensCotaNet_tempInfo As New ItensCotaNet_tempInfo
 
-        ' With no rows, where BOF and EOF are both true, the fields are not read and a new
+        ' With no current row, where BOF or EOF is true, the fields are not read and a new
         ' info object with default values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objItensCotaNet_tempInfo.Empresa_cotn = Empresa_cotn
             objItensCotaNet_tempInfo.Obra_cotn = Obra_cotn

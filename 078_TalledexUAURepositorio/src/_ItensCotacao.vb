@@ -1096,9 +1096,9 @@ Public MustInherit Class _ItensCotacao
 	Public Function GetInfoData() As ItensCotacaoInfo
 		Dim objInfo As New ItensCotacaoInfo()
 
-		' The copy is skipped only when the view is at both BOF and EOF, which is the case
-		' with no rows. A freshly created info object is then returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The copy is skipped when there is no current row, that is, when the view is at
+		' BOF or EOF. A freshly created info object is then returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Empresa_item = Empresa_item
 			objInfo.NumCot_item = NumCot_item
 			objInfo.CodIns_item = CodIns_item

@@ -2069,9 +2069,9 @@ Public Function GetInfoData() As ItensCotacaoServInfo
 
 	Dim info As New ItensCotacaoServInfo()
 
-	' The check fails only when EOF and BOF are both set, which in ADO marks an empty recordset.
-	' In that case the returned info keeps its default values.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	' The check fails when there is no current row, that is, when EOF or BOF is set. In that
+	' case the returned info keeps its default values.
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		info.Empresa_ItemServ = Me.Empresa_ItemServ
 		info.NumCot_ItemServ = Me.NumCot_ItemServ

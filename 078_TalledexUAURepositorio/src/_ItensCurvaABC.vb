@@ -2250,9 +2250,9 @@ Public MustInherit Class _ItensCurvaABC
     Public Function GetInfoData() As ItensCurvaABCInfo
         Dim objItensCurvaABCInfo As ItensCurvaABCInfo = New ItensCurvaABCInfo
 
-        ' For an empty set, where the recordset is at both BOF and EOF, no field is read and the
+        ' With no current row, where the recordset is at BOF or EOF, no field is read and the
         ' returned object keeps its default values.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objItensCurvaABCInfo.Num_iabc = Me.Num_iabc
             objItensCurvaABCInfo.NumAbc_iabc = Me.NumAbc_iabc
             objItensCurvaABCInfo.CodUn_iabc = Me.CodUn_iabc

@@ -1007,9 +1007,9 @@ Public MustInherit Class _ItensDeEstrutura
 	
 	Public Function GetInfoData() As ItensDeEstruturaInfo
 		Dim objItensDeEstruturaInfo As New ItensDeEstruturaInfo()
-		' An empty info object comes back only when the view is at both BOF and EOF, as with an
-		' empty recordset.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' An empty info object comes back when there is no current row, that is, when the view
+		' is at BOF or EOF.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objItensDeEstruturaInfo.Codigo_cger = Me.Codigo_cger
 
 			If MyBase.IsColumnNull("Desc_cger") Then

@@ -689,9 +689,9 @@ Public MustInherit Class _ItensDevolucaoMaterial
 	
 		Dim objItensDevolucaoMaterialInfo As New ItensDevolucaoMaterialInfo()
 	
-		' EOF and BOF together mean there are no rows. In that case an info holding default
+		' EOF or BOF means there is no current row. In that case an info holding default
 		' values is returned, not Nothing.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objItensDevolucaoMaterialInfo.NumDev_idm = Me.NumDev_idm
 			objItensDevolucaoMaterialInfo.Item_idm = Me.Item_idm
 			objItensDevolucaoMaterialInfo.Empresa_idm = Me.Empresa_idm

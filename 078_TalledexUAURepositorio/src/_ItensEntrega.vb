@@ -1358,9 +1358,9 @@ Public MustInherit Class _ItensEntrega
 
 		Dim objItensEntregaInfo As New ItensEntregaInfo()
 
-		' The copy is skipped only when the view is both BOF and EOF, which is an empty set.
-		' In that case a fresh info object with nothing assigned is returned.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The copy is skipped when there is no current row, that is, when the view is at BOF
+		' or EOF. In that case a fresh info object with nothing assigned is returned.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objItensEntregaInfo.Empresa_ItensEnt = Me.Empresa_ItensEnt
 			objItensEntregaInfo.NumCot_ItensEnt = Me.NumCot_ItensEnt
 			objItensEntregaInfo.CondPag_ItensEnt = Me.CondPag_ItensEnt

@@ -3091,9 +3091,9 @@ Public MustInherit Class _ItensHistSincronizacaoOrcaPlan
 		' Starts from a fresh info object, so fields not copied below keep that object's own
 		' defaults.
 		Dim objItensHistSincronizacaoOrcaPlanInfo As New ItensHistSincronizacaoOrcaPlanInfo()
-		' The fields are copied unless the view is at BOF and at EOF at once, which is the case
-		' when it is empty. In that case an info holding only its default values is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise an info holding only its default values is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objItensHistSincronizacaoOrcaPlanInfo.Num_ihsop = Me.Num_ihsop
 			objItensHistSincronizacaoOrcaPlanInfo.NumHist_ihsop = Me.NumHist_ihsop
 			objItensHistSincronizacaoOrcaPlanInfo.ItemOrca_ihsop = Me.ItemOrca_ihsop

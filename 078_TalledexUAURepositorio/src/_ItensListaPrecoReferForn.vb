@@ -1099,9 +1099,9 @@ Public MustInherit Class _ItensListaPrecoReferForn
         Dim info As ItensListaPrecoReferFornInfo
         info = New ItensListaPrecoReferFornInfo
                   
-        ' In ADO, EOF and BOF both true means the recordset has no rows. The info is returned with
-        ' its defaults and nothing is read.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        ' In ADO, EOF or BOF true means there is no current row. The info is returned with its
+        ' defaults and nothing is read.
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             
             Return info
 

@@ -1025,14 +1025,14 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 	End Sub
 
 	''' <summary>
-	''' The test is false only when the cursor sits at both BOF and EOF, as on an empty recordset.
-	''' In that case an info object with default values is returned. A null column leaves the
+	''' The test is false when there is no current row, that is, when the cursor sits at BOF or
+	''' EOF. In that case an info object with default values is returned. A null column leaves the
 	''' matching info property at its default.
 	''' </summary>
 	Public Function GetInfoData() As ItensListaPrecoReferFornFinalInfo
 		Dim objItensListaPrecoReferFornFinalInfo As New ItensListaPrecoReferFornFinalInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objItensListaPrecoReferFornFinalInfo.Num_ilprff = Me.Num_ilprff
 			objItensListaPrecoReferFornFinalInfo.NumIlprf_ilprff = Me.NumIlprf_ilprff
 			If Me.IsColumnNull(ColumnNames.PorcIPI_ilprff) Then

@@ -2614,14 +2614,14 @@ Public MustInherit Class _ItensListaPrecoReferencia
 
 	''' <summary>
 	''' Copies the current row into a new Info. Columns that are null in the row are left unset
-	''' on the Info rather than copied. When the view is at both BOF and EOF, as on an empty
-	''' recordset, nothing is copied and the Info keeps its defaults.
+	''' on the Info rather than copied. When there is no current row, that is, when the view is
+	''' at BOF or EOF, nothing is copied and the Info keeps its defaults.
 	''' </summary>
 	Public Function GetInfoData() as ItensListaPrecoReferenciaInfo
 		Dim objItensListaPrecoReferenciaInfo As ItensListaPrecoReferenciaInfo = New ItensListaPrecoReferenciaInfo()
 
-		' The copy is skipped only when both EOF and BOF are true.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then 
+		' The copy is skipped when EOF or BOF is true, that is, when there is no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then 
 			objItensListaPrecoReferenciaInfo.NumLista_ilpr = Me.NumLista_ilpr
 			objItensListaPrecoReferenciaInfo.CodIns_ilpr = Me.CodIns_ilpr
 			If Me.IsColumnNull("Preco_ilpr") Then

@@ -1870,12 +1870,12 @@ Public MustInherit Class _ItensManut
 
 #Region "GetInfoData"
   ''' <summary>
-  ''' Copies the current row into a new info object. When the cursor is at both BOF and EOF, which
-  ''' is the case for an empty recordset, the returned object has no values set.
+  ''' Copies the current row into a new info object. When there is no current row, that is, when
+  ''' the cursor is at BOF or EOF, the returned object has no values set.
   ''' </summary>
   Public Function GetInfoData() As ItensManutInfo
     Dim objWorkItensManutInfo As New ItensManutInfo()
-    If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+    If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
       objWorkItensManutInfo.Num_ItensMnt = Me.Num_ItensMnt
       objWorkItensManutInfo.NumMnt_ItensMnt = Me.NumMnt_ItensMnt
       objWorkItensManutInfo.NumPat_ItensMnt = Me.NumPat_ItensMnt

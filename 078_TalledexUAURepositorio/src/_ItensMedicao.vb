@@ -1588,13 +1588,13 @@ Public MustInherit Class _ItensMedicao
 
 	''' <summary>
 	''' Copies the current row into a new Info object. Columns that are null in the row are not
-	''' assigned, so they keep the Info object's own initial state. If the condition fails, an empty
-	''' Info object is returned.
+	''' assigned, so they keep the Info object's own initial state. If there is no current row (EOF
+	''' or BOF), an empty Info object is returned.
 	''' </summary>
 	Public Function GetInfoData() As ItensMedicaoInfo
 
 		Dim objItensMedicaoInfo As New ItensMedicaoInfo()
-		If Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF And Not Me.DefaultView.BOF Then
 
 			objItensMedicaoInfo.Empresa_Item = Me.Empresa_Item
 

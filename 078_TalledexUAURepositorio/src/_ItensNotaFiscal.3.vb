@@ -509,9 +509,9 @@ Partial Public MustInherit Class _ItensNotaFiscal
 	''' </summary>
 	Public Function GetInfoData() As ItensNotaFiscalInfo
 		Dim pInfo As New ItensNotaFiscalInfo()
-		' EOF and BOF are both true only for an empty view. In that case the returned info
+		' EOF or BOF is true when there is no current row. In that case the returned info
 		' object is newly created with no field assigned.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			pInfo.EmpresaNf_inf = EmpresaNf_inf
 			pInfo.Num_inf = Num_inf
 			' A null column leaves the matching info field unassigned, so the caller must

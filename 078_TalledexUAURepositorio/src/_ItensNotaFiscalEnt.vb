@@ -2387,9 +2387,9 @@ Public MustInherit Class _ItensNotaFiscalEnt
 	''' </summary>
 	Public Function GetInfoData() As ItensNotaFiscalEntInfo
 		Dim objInfoData As New ItensNotaFiscalEntInfo()
-		' This is false only when EOF and BOF are both set, which ADO reports for an empty
-		' recordset. In that case an Info with nothing assigned is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This is false when there is no current row, that is, when EOF or BOF is set. In
+		' that case an Info with nothing assigned is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfoData.EmpresaNfe_infe=Me.EmpresaNfe_infe
 			objInfoData.Item_Infe=Me.Item_Infe
 			' A null column leaves the matching Info member unassigned, so the caller sees the

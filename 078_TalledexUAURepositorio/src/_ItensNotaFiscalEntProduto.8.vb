@@ -7,19 +7,18 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
     Inherits SqlClientEntity
 #Region "GetInfoData (CSLA Support)"
     ''' <summary>
-    ''' Copies the current row of DefaultView into a new ItensNotaFiscalEntProdutoInfo. On an
-    ''' empty recordset the block is skipped and the object keeps only its initial values. A
-    ''' caller therefore cannot tell an empty result from a row of default values by the return
-    ''' value alone. The class is MustInherit and Partial, so it is used through a derived class
-    ''' and other parts may add members to it.
+    ''' Copies the current row of DefaultView into a new ItensNotaFiscalEntProdutoInfo. With no
+    ''' current row (EOF or BOF) the block is skipped and the object keeps only its initial
+    ''' values. A caller therefore cannot tell an empty result from a row of default values by
+    ''' the return value alone. The class is MustInherit and Partial, so it is used through a
+    ''' derived class and other parts may add members to it.
     ''' </summary>
     Public Function GetInfoData() As ItensNotaFiscalEntProdutoInfo
 
         Dim infoData As New ItensNotaFiscalEntProdutoInfo()
 
-        ' The test is false only when BOF and EOF are both true, which in ADO means the
-        ' recordset has no rows. Being at EOF alone, or at BOF alone, still enters the block.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test is false when there is no current row, that is, when EOF or BOF is set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' These key columns, and the numeric amounts further down, are read with no
             ' IsColumnNull check, unlike the text and code columns. A null in one of them goes

@@ -613,9 +613,9 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoDifICMS
     Public Function GetInfoData() As ItensNotaFiscalEntProdutoDifICMSInfo
 
         Dim objItensNotaFiscalEntProdutoDifICMSInfo As New ItensNotaFiscalEntProdutoDifICMSInfo
-        ' The fields are copied unless the view is at both BOF and EOF, which ADO reports for
-        ' an empty recordset. In that case the returned Info keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied only when there is a current row, that is, when the view is
+        ' at neither BOF nor EOF. Otherwise the returned Info keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objItensNotaFiscalEntProdutoDifICMSInfo.Empresa_infep = Me.Empresa_infep
             objItensNotaFiscalEntProdutoDifICMSInfo.NumNfe_infep = Me.NumNfe_infep
             objItensNotaFiscalEntProdutoDifICMSInfo.Num_infep = Me.Num_infep

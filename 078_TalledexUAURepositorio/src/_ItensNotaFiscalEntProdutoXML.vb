@@ -2721,9 +2721,9 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
     Public Function GetInfoData() As ItensNotaFiscalEntProdutoXMLInfo
         Dim objItensNotaFiscalEntProdutoXMLInfo As New ItensNotaFiscalEntProdutoXMLInfo()
 
-        ' The object is filled unless BOF and EOF are both true, which for an ADO recordset
-        ' means there are no rows. With no rows, the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The object is filled only when there is a current row, that is, when neither BOF nor
+        ' EOF is true. With no current row, the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objItensNotaFiscalEntProdutoXMLInfo.Identificador_infep = Me.Identificador_infep
 

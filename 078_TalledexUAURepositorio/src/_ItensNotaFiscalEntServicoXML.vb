@@ -1098,9 +1098,9 @@ Public MustInherit Class _ItensNotaFiscalEntServicoXML
 
     Public Function GetInfoData() As ItensNotaFiscalEntServicoXMLInfo
         Dim objItensNotaFiscalEntServicoXMLInfo As ItensNotaFiscalEntServicoXMLInfo = New ItensNotaFiscalEntServicoXMLInfo
-        ' On an empty view BOF and EOF are both true, so an Info holding only default values is
+        ' With no current row, where BOF or EOF is true, an Info holding only default values is
         ' returned.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             objItensNotaFiscalEntServicoXMLInfo.Identificador_infes = Me.Identificador_infes
             objItensNotaFiscalEntServicoXMLInfo.IdentificadorNFe_infes = Me.IdentificadorNFe_infes
             objItensNotaFiscalEntServicoXMLInfo.DescrServ_infep = Me.DescrServ_infep

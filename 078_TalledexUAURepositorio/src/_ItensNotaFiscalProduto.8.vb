@@ -16,9 +16,9 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
     Public Function GetInfoData() As ItensNotaFiscalProdutoInfo
         Dim info As New ItensNotaFiscalProdutoInfo()
 
-        ' Both EOF and BOF are true only when the recordset has no rows. In that case no column is
-        ' read, and the caller gets an info object that holds only its default values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row. In that case no column is read, and the
+        ' caller gets an info object that holds only its default values.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             ' The three row identifiers, like the numeric groups further down, are copied without
             ' an IsColumnNull check. Only the columns wrapped in that check are handled as
             ' nullable in this method.

@@ -852,9 +852,9 @@ Public MustInherit Class _ItensOrdemCompra
 
 	Public Function GetInfoData() As ItensOrdemCompraInfo
 		Dim objItensOrdemCompraInfo As New ItensOrdemCompraInfo()
-		' Fields are copied unless the recordset is at BOF and EOF at once, which in ADO means it
-		' has no rows. In that case a blank info object is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' Fields are copied only when there is a current row, that is, when the recordset is at
+		' neither BOF nor EOF. Otherwise a blank info object is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objItensOrdemCompraInfo.Empresa_Ioc = Me.Empresa_Ioc
 			objItensOrdemCompraInfo.Obra_Ioc = Me.Obra_Ioc
 			objItensOrdemCompraInfo.NumeroOC_Ioc = Me.NumeroOC_Ioc

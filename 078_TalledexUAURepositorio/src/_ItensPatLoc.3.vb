@@ -368,9 +368,9 @@ Partial Public MustInherit Class _ItensPatLoc
         ' at its default.
         Dim objItensPatLocInfo As New ItensPatLocInfo
 
-        ' Fields are read only when EOF and BOF are not both true. On an empty recordset both are
-        ' true, and the empty object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read only when neither EOF nor BOF is true. With no current row, at EOF or
+        ' BOF, the empty object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' Unqualified names below read the current row of this recordset. Columns are checked
             ' here by literal strings, while AddNew uses ColumnNames(), so renaming a column means

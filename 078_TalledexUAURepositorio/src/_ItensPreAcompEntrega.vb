@@ -1151,9 +1151,9 @@ Public MustInherit Class _ItensPreAcompEntrega
 
     Public Function GetInfoData() As ItensPreAcompEntregaInfo
         Dim objItensPreAcompEntregaInfo As New ItensPreAcompEntregaInfo()
-        ' A row is read only when the set is not empty (EOF and BOF both true means no rows).
-        ' For an empty set, the returned info holds only default values.
-        If (Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)) Then
+        ' A row is read only when there is a current row (EOF or BOF true means none). With
+        ' no current row, the returned info holds only default values.
+        If (Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)) Then
 
             objItensPreAcompEntregaInfo.Num_ipae = Me.Num_ipae
             objItensPreAcompEntregaInfo.NumPae_ipae = Me.NumPae_ipae

@@ -1884,14 +1884,14 @@ MustInherit Public Class _ItensProcEstorno
     End Sub
 
     ''' <summary>
-    ''' Returns a new info object. It stays at its defaults when the view has no rows, that is, when
-    ''' it is both at BOF and at EOF.
+    ''' Returns a new info object. It stays at its defaults when the view has no current row, that
+    ''' is, when it is at BOF or at EOF.
     ''' </summary>
     Public Function GetInfoData() As ItensProcEstornoInfo
 
         Dim objDadosItensProcEstornoInfo As New ItensProcEstornoInfo
 
-        If DefaultView.EOF() = False OrElse DefaultView.BOF() = False Then
+        If DefaultView.EOF() = False AndAlso DefaultView.BOF() = False Then
 
             objDadosItensProcEstornoInfo.CodInsProc_Item = CodInsProc_Item
             objDadosItensProcEstornoInfo.NumProc_Item = NumProc_Item

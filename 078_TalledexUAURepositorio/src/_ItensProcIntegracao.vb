@@ -662,14 +662,14 @@ Public MustInherit Class _ItensProcIntegracao
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info object. If the view is both BOF and EOF, which
-    ''' ADO reports for an empty recordset, the object comes back with no fields set.
+    ''' Copies the current row into a new Info object. If the view is at BOF or EOF, so that
+    ''' there is no current row, the object comes back with no fields set.
     ''' </summary>
     Public Function GetInfoData() As ItensProcIntegracaoInfo
         Dim objItensProcIntegracaoInfo As New ItensProcIntegracaoInfo
 
-        ' The fields are copied whenever the view is not both BOF and EOF.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The fields are copied only when the view is at neither BOF nor EOF.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
             objItensProcIntegracaoInfo.Empresa_item = Me.Empresa_item
             objItensProcIntegracaoInfo.NumProc_item = Me.NumProc_item

@@ -1182,9 +1182,9 @@ Public MustInherit Class _ItensReajcontrato
 
             Dim Classe As ItensReajcontratoInfo = New ItensReajcontratoInfo()
 
-            ' When the recordset is empty, EOF and BOF are both true. In that case the returned
-            ' info keeps its default values instead of reading a row.
-            If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+            ' When there is no current row, EOF or BOF is true. In that case the returned info
+            ' keeps its default values instead of reading a row.
+            If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             Else
 				Classe.Empresa_item = Me.Empresa_item
 				Classe.Contrato_item = Me.Contrato_item

@@ -936,9 +936,10 @@ Public MustInherit Class _ItensReajcontratoHist
 
     Public Function GetInfoData() As ItensReajcontratoHistInfo
         Dim objInfo As ItensReajcontratoHistInfo = New ItensReajcontratoHistInfo()
-        ' Fields are copied unless the recordset is at both BOF and EOF, which is the empty case.
-        ' An empty recordset returns an Info holding only its default values.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' Fields are copied only when there is a current row, that is, when the recordset is at
+        ' neither BOF nor EOF. With no current row, an Info holding only its default values is
+        ' returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Empresa_itemHist = Me.Empresa_itemHist
             objInfo.Contrato_itemHist = Me.Contrato_itemHist
             objInfo.NumHist_itemHist = Me.NumHist_itemHist

@@ -1652,12 +1652,12 @@ Public MustInherit Class _ItensReaproveitamentoCompra
 		End Sub
 	
 		''' <summary>
-		''' When the recordset is empty, with both EOF and BOF true, an info object with default
+		''' When there is no current row, with EOF or BOF true, an info object with default
 		''' values is returned.
 		''' </summary>
 		Public Function GetInfoData() As ItensReaproveitamentoCompraInfo
 			Dim objItensReaproveitamentoCompraInfo As New ItensReaproveitamentoCompraInfo()
-			If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+			If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 				objItensReaproveitamentoCompraInfo.Empresa_irc = Me.Empresa_irc
 				objItensReaproveitamentoCompraInfo.Obra_irc = Me.Obra_irc
 				objItensReaproveitamentoCompraInfo.Cotacao_irc = Me.Cotacao_irc

@@ -643,9 +643,9 @@ Public MustInherit Class _ItensReaproveitamentoOC
 	Public Function GetInfoData() As ItensReaproveitamentoOCInfo
 		dim objInfo as new ItensReaproveitamentoOCInfo()
 
-		' Fields are copied unless the recordset is at both BOF and EOF, which is how ADO reports
-		' an empty recordset. In that case a blank Info object is returned.
-		If (Not DirectCast(Me.DefaultView, RecordsetClass).EOF OrElse Not DirectCast(Me.DefaultView, RecordsetClass).BOF) Then
+		' Fields are copied only when there is a current row, that is, when the recordset is at
+		' neither BOF nor EOF. Otherwise a blank Info object is returned.
+		If (Not DirectCast(Me.DefaultView, RecordsetClass).EOF AndAlso Not DirectCast(Me.DefaultView, RecordsetClass).BOF) Then
 		
 			objInfo.Empresa_iroc = Empresa_iroc
 			objInfo.Obra_iroc = Obra_iroc

@@ -1934,9 +1934,9 @@ Public MustInherit Class _ItensRecebidas
 
 	Public Function GetInfoData() As ItensRecebidasInfo
 		Dim objItensRecebidasInfo As ItensRecebidasInfo = New ItensRecebidasInfo()
-		' An empty info object comes back only when the view is at both BOF and EOF, that is,
-		' when it has no rows.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' An empty info object comes back when the view is at BOF or EOF, that is, when it
+		' has no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objItensRecebidasInfo.Empresa_itr = Me.Empresa_itr
 			objItensRecebidasInfo.NumVend_Itr = Me.NumVend_Itr

@@ -2449,13 +2449,12 @@ Public MustInherit Class _ItensRequisicoes
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info object. When the view is at both BOF and EOF,
-    ''' which in ADO means it has no rows, nothing is copied and an empty Info object is
-    ''' returned.
+    ''' Copies the current row into a new Info object. When the view is at BOF or EOF, so
+    ''' that it has no current row, nothing is copied and an empty Info object is returned.
     ''' </summary>
     Public Function GetInfoData() As ItensRequisicoesInfo
         Dim objObjItensRequisicoesInfo As New ItensRequisicoesInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             'mover os campos para a propriedade
             objObjItensRequisicoesInfo.Empresa_ireq = Me.Empresa_ireq
             objObjItensRequisicoesInfo.NumRequisicao_ireq = Me.NumRequisicao_ireq

@@ -1654,9 +1654,9 @@ Public MustInherit Class _ItensRevisaoGeral
 
         Dim objInfo As ItensRevisaoGeralInfo = New ItensRevisaoGeralInfo
 
-        ' ADO reports both BOF and EOF only on an empty recordset. In that case the new info
+        ' ADO reports BOF or EOF when there is no current row. In that case the new info
         ' object is returned with its default values instead of raising.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInfo.Codigo_ItemRevGer = Me.Codigo_ItemRevGer
             objInfo.CodRevGer_ItemRevGer = Me.CodRevGer_ItemRevGer

@@ -659,10 +659,10 @@ Public MustInherit Class _ItensRevisaoPatrimonio
 
     Public Function GetInfoData() As ItensRevisaoPatrimonioInfo
         Dim objItensRevisaoPatrimonioInfo As ItensRevisaoPatrimonioInfo = New ItensRevisaoPatrimonioInfo()
-        ' The fields are copied unless the view is at both BOF and EOF, which ADO reports when
-        ' the recordset holds no rows. In that case the info comes back with default values:
-        ' Nothing for strings and zero for numbers and bytes.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the info comes back with default values: Nothing for
+        ' strings and zero for numbers and bytes.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objItensRevisaoPatrimonioInfo.NumPat_ItensRevPat = Me.NumPat_ItensRevPat
             objItensRevisaoPatrimonioInfo.CodRevGer_ItensRevPat = Me.CodRevGer_ItensRevPat
             objItensRevisaoPatrimonioInfo.CodIns_ItensRevPat = Me.CodIns_ItensRevPat

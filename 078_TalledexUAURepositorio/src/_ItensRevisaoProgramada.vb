@@ -2067,9 +2067,9 @@ Public MustInherit Class _ItensRevisaoProgramada
     Public Function GetInfoData() As ItensRevisaoProgramadaInfo
 
         Dim otmpItensRevisaoProgramadaInfo As New ItensRevisaoProgramadaInfo
-        ' The fields are copied unless the view is at both BOF and EOF, which is how an empty set
-        ' presents. In that case the info comes back with the values it was created with.
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+        ' The fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the info comes back with the values it was created with.
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 
             otmpItensRevisaoProgramadaInfo.CodRevProg_ItensRevProg = CodRevProg_ItensRevProg
 

@@ -2086,9 +2086,9 @@ Public MustInherit Class _ItensSimulados
     '''<remarks>: Olhar como exemplo para utilizar nos métodos pertinentes.</remarks>
     Public Function GetInfoData() As ItensSimuladosInfo
         Dim objItensSimulados As New ItensSimuladosInfo
-        ' The copy is skipped only when EOF and BOF are both true, as on an empty recordset. In
-        ' that case the returned object holds only its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when EOF or BOF is true, that is, when there is no current row.
+        ' In that case the returned object holds only its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objItensSimulados.Empresa_sim = Me.Empresa_sim
             objItensSimulados.Cotacao_sim = Me.Cotacao_sim

@@ -1592,9 +1592,9 @@ Public MustInherit Class _ItensSimuladosConf
 	Public Function GetInfoData() As ItensSimuladosConfInfo
 		Dim objInfo as New ItensSimuladosConfInfo
 		
-		' The body is skipped only when the view is at both BOF and EOF, as with an empty set. In
-		' that case the caller gets a new info object with nothing assigned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The body is skipped when there is no current row, that is, when the view is at BOF or
+		' EOF. In that case the caller gets a new info object with nothing assigned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objInfo.Empresa_Simc = Me.Empresa_Simc
 			objInfo.Obra_Simc = Me.Obra_Simc

@@ -2007,9 +2007,10 @@ End Sub
 
 		Dim objItensSimuladosConfServInfo As New ItensSimuladosConfServInfo() 
 
-		' The fields are filled unless the cursor is at both BOF and EOF, as in an empty
-		' recordset. In that case a new Info object with default values is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The fields are filled only when there is a current row, that is, when the
+		' cursor is at neither BOF nor EOF. Otherwise a new Info object with default
+		' values is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objItensSimuladosConfServInfo.Empresa_SimcServ = Me.Empresa_SimcServ
 			objItensSimuladosConfServInfo.Obra_SimcServ = Me.Obra_SimcServ
 			objItensSimuladosConfServInfo.Cotacao_SimcServ = Me.Cotacao_SimcServ

@@ -1885,14 +1885,14 @@ Public MustInherit Class _ItensSimuladosServ
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. An empty recordset (both BOF and EOF) skips the copy
-    ''' and returns an Info with every field at its default.
+    ''' Copies the current row into a new Info. With no current row (BOF or EOF) the copy is skipped
+    ''' and an Info with every field at its default is returned.
     ''' </summary>
     Public Function GetInfoData() As ItensSimuladosServInfo
 
         Dim objItensSimuladosServInfo As ItensSimuladosServInfo = new ItensSimuladosServInfo()
 
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objItensSimuladosServInfo.Empresa_SimServ = Me.Empresa_SimServ
             objItensSimuladosServInfo.Cotacao_SimServ = Me.Cotacao_SimServ
             objItensSimuladosServInfo.NumSimu_SimServ = Me.NumSimu_SimServ

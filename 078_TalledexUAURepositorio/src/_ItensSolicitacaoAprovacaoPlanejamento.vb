@@ -3245,9 +3245,10 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 	''' </summary>
 	Public Function GetInfoData() As ItensSolicitacaoAprovacaoPlanejamentoInfo
 		Dim objInfo As New ItensSolicitacaoAprovacaoPlanejamentoInfo()
-		' Fields are read unless the cursor is at both BOF and EOF, which is the empty
-		' recordset. An empty recordset returns an info with default values.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' Fields are read only when there is a current row, that is, when the cursor
+		' is at neither BOF nor EOF. With no current row, an info with default values
+		' is returned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Num_isap = Num_isap
 			objInfo.Empresa_isap = Empresa_isap
 			objInfo.Obra_isap = Obra_isap

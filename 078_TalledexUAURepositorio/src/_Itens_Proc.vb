@@ -2129,10 +2129,10 @@ Public MustInherit Class _Itens_Proc
     Public Function GetInfoData() As Itens_ProcInfo
         Dim objItens_ProcInfo As New Itens_ProcInfo()
 
-        ' This is true unless EOF and BOF are both set, which is the empty-recordset case. In that
-        ' case a new Itens_ProcInfo with only default values is returned. When a nullable column
-        ' is null, that field is left unset in the returned object.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' This is true only when there is a current row, that is, when neither EOF nor BOF is set.
+        ' Otherwise a new Itens_ProcInfo with only default values is returned. When a nullable
+        ' column is null, that field is left unset in the returned object.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
 
 			objItens_ProcInfo.Empresa_item = Me.Empresa_item
 			objItens_ProcInfo.NumProc_Item = Me.NumProc_Item

@@ -243,9 +243,9 @@ Partial Public Class _JornadaTrabalho
     End Sub
     Public Function GetInfoData() As JornadaTrabalhoInfo
         Dim objJornadaTrabalhoInfo As JornadaTrabalhoInfo = New JornadaTrabalhoInfo
-        ' This is true unless the view is both BOF and EOF, which is the empty case. For an empty
-        ' set, a blank info is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is true only when there is a current row, that is, when the view is at neither BOF
+        ' nor EOF. With no current row, a blank info is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objJornadaTrabalhoInfo.NumJorn_JorTr = Me.NumJorn_JorTr
 
             objJornadaTrabalhoInfo.Desc_JorTr = Me.Desc_JorTr

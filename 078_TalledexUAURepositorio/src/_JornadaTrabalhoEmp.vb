@@ -1328,9 +1328,9 @@ End Property
 
 		Dim objJornadaTrabalhoEmpInfo As New JornadaTrabalhoEmpInfo()
 
-		' No row is copied only when EOF and BOF are both true. In that case the caller gets
-		' an info object with default values only.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' No row is copied when EOF or BOF is true, that is, when there is no current row.
+		' In that case the caller gets an info object with default values only.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 			objJornadaTrabalhoEmpInfo.NumJorn_JorTrEmp = Me.NumJorn_JorTrEmp
 			objJornadaTrabalhoEmpInfo.CodEmp_JorTrEmp = Me.CodEmp_JorTrEmp

@@ -239,9 +239,9 @@ Partial Public Class _JustificativaAprovacao
 
         Dim objJustificativaAprovacaoInfo As New JustificativaAprovacaoInfo
 
-        ' When EOF and BOF are both true, no row is current and the object is returned with
-        ' only its default values.
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+        ' When EOF or BOF is true, no row is current and the object is returned with only
+        ' its default values.
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 
             objJustificativaAprovacaoInfo.Num_JusAp = Num_JusAp
             objJustificativaAprovacaoInfo.NumJustificativaPadrao_JusAp = NumJustificativaPadrao_JusAp

@@ -1796,9 +1796,9 @@ Public MustInherit Class _JustificativaItensCot
         Dim objInfo As New JustificativaItensCotInfo
 
 
-        ' False only when the view is at both BOF and EOF, which is the empty case. An empty
-        ' set returns an info object with every value left at its default.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' False when there is no current row, that is, when the view is at BOF or EOF. Then
+        ' an info object with every value left at its default is returned.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             ' Num_jus and the non-nullable columns below are copied with no null check.
             objInfo.Num_jus = Num_jus

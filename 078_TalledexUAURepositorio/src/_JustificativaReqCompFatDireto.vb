@@ -1852,14 +1852,14 @@ End Sub
 
 ''' <summary>
 ''' Copies the current row into a new info object. It falls back to an info with default values
-''' only when the view is at both EOF and BOF, which happens when there are no rows.
+''' when there is no current row, that is, when the view is at EOF or BOF.
 ''' </summary>
 Public Function GetInfoData() As JustificativaReqCompFatDiretoInfo
 
     Dim objJustificativaReqCompFatDiretoInfo As New JustificativaReqCompFatDiretoInfo
 
-    ' OrElse means any position other than both-ends-at-once counts as having a current row.
-    If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+    ' AndAlso means only a position at neither end counts as having a current row.
+    If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
         objJustificativaReqCompFatDiretoInfo.Num_jrfd = Me.Num_jrfd
         objJustificativaReqCompFatDiretoInfo.Empresa_jrfd = Me.Empresa_jrfd
         objJustificativaReqCompFatDiretoInfo.Obra_jrfd = Me.Obra_jrfd

@@ -1116,13 +1116,13 @@ Public MustInherit Class _JustificativasPadrao
     ''' <example>Item = Tabela.GetInfoData()</example>
     ''' <returns>JustificativasPadraoInfo</returns>
     Public Function GetInfoData() As JustificativasPadraoInfo
-        ' When the view is both BOF and EOF, the info comes back with default values and no
+        ' When the view is at BOF or EOF, the info comes back with default values and no
         ' row is read.
         Dim objJustificativasPadraoInfo As JustificativasPadraoInfo = New JustificativasPadraoInfo
 
         ' Reading Num_jp here returns the current row's value, so the cursor must be on the
         ' row to convert.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objJustificativasPadraoInfo.Num_jp = Num_jp
             objJustificativasPadraoInfo.Descricao_jp = Descricao_jp
 

@@ -3445,16 +3445,16 @@ Public MustInherit Class _LancFiscal
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. If the view is empty, the info comes back
-    ''' with the defaults of its constructor.
+    ''' Copies the current row into a new info object. If there is no current row (BOF or EOF),
+    ''' the info comes back with the defaults of its constructor.
     ''' </summary>
     Public Function GetInfoData() As LancFiscalInfo
 
         GetInfoData = New LancFiscalInfo()
 
-        ' Fields are read unless BOF and EOF both hold, which happens only when the view is
-        ' empty.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read only when there is a current row, that is, when neither BOF nor
+        ' EOF holds.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' The key, Valor_lf, Tipo_lf, Ano_lf, NumMsc_lf and DataCad_lf are read without a
             ' NULL check, matching the direct copies in AddNew.
             GetInfoData.Num_lf = Me.Num_lf

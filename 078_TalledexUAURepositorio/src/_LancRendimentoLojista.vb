@@ -2135,9 +2135,9 @@ Public class ColumnNames
 
         Dim objLancRendimentoLojistaInfo As New LancRendimentoLojistaInfo
 
-        ' Only an empty recordset, with both BOF and EOF true, skips the copy. In that case an
-        ' Info with every member at its default is returned.
-        If Not ((Me.DefaultView.EOF) AndAlso (Me.DefaultView.BOF)) Then
+        ' Having no current row, with BOF or EOF true, skips the copy. In that case an Info
+        ' with every member at its default is returned.
+        If Not ((Me.DefaultView.EOF) OrElse (Me.DefaultView.BOF)) Then
 
               objLancRendimentoLojistaInfo.Obra_lrj= Obra_lrj
         objLancRendimentoLojistaInfo.Empresa_lrj= Empresa_lrj

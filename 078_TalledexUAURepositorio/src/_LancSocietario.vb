@@ -1387,10 +1387,10 @@ Public MustInherit Class _LancSocietario
         ' entity row.
         Dim objLancSocietarioInfo As New LancSocietarioInfo()
 
-        ' The copy is skipped only when EOF and BOF are both true, which is the empty
-        ' position. In that case the caller gets a new info with default values in every
+        ' The copy is skipped when EOF or BOF is true, that is, when there is no current
+        ' row. In that case the caller gets a new info with default values in every
         ' field.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objLancSocietarioInfo.Num_ls = Me.Num_ls
             objLancSocietarioInfo.Empresa_ls = Me.Empresa_ls
             objLancSocietarioInfo.Data_ls = Me.Data_ls

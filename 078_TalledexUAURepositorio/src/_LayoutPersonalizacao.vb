@@ -1416,8 +1416,8 @@ Public MustInherit Class _LayoutPersonalizacao
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the view is at both BOF and EOF, the info
-    ''' comes back with no values set.
+    ''' Copies the current row into a new info. When the view is at BOF or EOF, so that there
+    ''' is no current row, the info comes back with no values set.
     ''' </summary>
     Public Function GetInfoData() As LayoutPersonalizacaoInfo
 
@@ -1425,7 +1425,7 @@ Public MustInherit Class _LayoutPersonalizacao
 
         'passar os dados da classe para o Info
 
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 
             objLayoutPersonalizacaoInfo.Empresa_lyp = Me.Empresa_lyp
             objLayoutPersonalizacaoInfo.NumProd_lyp = Me.NumProd_lyp

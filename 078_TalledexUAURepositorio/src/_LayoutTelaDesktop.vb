@@ -1226,12 +1226,12 @@ Public MustInherit Class _LayoutTelaDesktop
 	End Sub
 
        ''' <summary>
-       ''' When the view is empty (EOF and BOF both true), the returned object keeps its default
+       ''' When there is no current row (EOF or BOF true), the returned object keeps its default
        ''' values. Otherwise it is a copy of the current row.
        ''' </summary>
        Public Function GetInfoData() As LayoutTelaDesktopInfo
            Dim objLayoutTelaDesktopInfo As New LayoutTelaDesktopInfo
-		If Not (Me.DefaultView.EOF and Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF or Me.DefaultView.BOF) Then
 			objLayoutTelaDesktopInfo.Usuario_ltd = Usuario_ltd
 			objLayoutTelaDesktopInfo.FormularioPai_ltd = FormularioPai_ltd
 			objLayoutTelaDesktopInfo.Formulario_ltd = Formulario_ltd

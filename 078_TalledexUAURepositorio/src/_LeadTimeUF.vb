@@ -1542,9 +1542,9 @@ Public MustInherit Class _LeadTimeUF
 		' -- Cria uma nova instância do LeadTimeUFInfo
 		Dim objLeadTimeUFInfo As New LeadTimeUFInfo
 
-		' On an empty view, both EOF and BOF are true. In that case the info comes back with its
-		' default values and nothing is read from the current row.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' With no current row, EOF or BOF is true. In that case the info comes back with its
+		' default values and nothing is read.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objLeadTimeUFInfo.Num_leaduf = Me.Num_leaduf
 			objLeadTimeUFInfo.CodNacaoUF_leaduf = Me.CodNacaoUF_leaduf
 			objLeadTimeUFInfo.DescUF_leaduf = Me.DescUF_leaduf

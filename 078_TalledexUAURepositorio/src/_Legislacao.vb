@@ -657,12 +657,12 @@ Public MustInherit Class _Legislacao
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. The copy is skipped only when EOF and BOF are both
-    ''' true, as on an empty recordset, which then yields a fresh info with default values.
+    ''' Copies the current row into a new info. The copy is skipped when EOF or BOF is true, that
+    ''' is, when there is no current row, which then yields a fresh info with default values.
     ''' </summary>
     Public Function GetInfoData() As LegislacaoInfo
         Dim objInfo As New LegislacaoInfo
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Codigo_Leg = Me.Codigo_Leg
             objInfo.TipoLeg_Leg = Me.TipoLeg_Leg
             objInfo.Descricao_Leg = Me.Descricao_Leg

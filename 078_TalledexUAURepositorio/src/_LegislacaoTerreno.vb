@@ -702,9 +702,9 @@ Public MustInherit Class _LegislacaoTerreno
 
         Dim obj As New LegislacaoTerrenoInfo()
 
-        ' The values are copied unless the cursor is at both BOF and EOF, which is the empty-set
-        ' case. An empty set returns a blank info object.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' The values are copied only when there is a current row, that is, when the cursor is at
+        ' neither BOF nor EOF. With no current row, a blank info object is returned.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
             obj.CodTerr_LegTerr = Me.CodTerr_LegTerr
             obj.CodLeg_LegTerr = Me.CodLeg_LegTerr

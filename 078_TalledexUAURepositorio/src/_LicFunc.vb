@@ -3446,9 +3446,9 @@ End Sub
 
         Dim _ret As New LicFuncInfo
 
-		' EOF and BOF both true means the view has no rows. In that case a default LicFuncInfo is
-		' returned with nothing copied.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' EOF or BOF true means the view has no current row. In that case a default LicFuncInfo
+		' is returned with nothing copied.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			' Values come from the current row, so the cursor must be positioned before this is
 			' called.
 			_ret.NumCapRH_LF = NumCapRH_LF

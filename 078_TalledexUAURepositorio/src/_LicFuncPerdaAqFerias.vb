@@ -612,10 +612,10 @@ Public MustInherit Class _LicFuncPerdaAqFerias
     	Dim objLicFuncPerdaAqFeriasInfo As LicFuncPerdaAqFeriasInfo
     	objLicFuncPerdaAqFeriasInfo = new LicFuncPerdaAqFeriasInfo()
 
-    	' Fields are copied unless the view is both BOF and EOF, which is the case with no rows.
-    	' With no rows, the returned object keeps its default values, and callers get an object
-    	' rather than Nothing.
-    	If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF
+    	' Fields are copied only when there is a current row, that is, when the view is at
+    	' neither BOF nor EOF. With no current row, the returned object keeps its default
+    	' values, and callers get an object rather than Nothing.
+    	If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF
 	    
             objLicFuncPerdaAqFeriasInfo.NumCapRH_LfPAqF = Me.NumCapRH_LfPAqF
             objLicFuncPerdaAqFeriasInfo.NumLF_LfPAqF = Me.NumLF_LfPAqF

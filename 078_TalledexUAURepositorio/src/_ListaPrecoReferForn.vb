@@ -1917,9 +1917,9 @@ Public MustInherit Class _ListaPrecoReferForn
     Public Function GetInfoData() As ListaPrecoReferFornInfo
         Dim objListaPrecoReferFornInfo As New ListaPrecoReferFornInfo
 
-        ' An empty recordset (both BOF and EOF) returns a new info with default values instead
+        ' With no current row (BOF or EOF), a new info with default values is returned instead
         ' of reading fields.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then Return objListaPrecoReferFornInfo
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then Return objListaPrecoReferFornInfo
 
         objListaPrecoReferFornInfo.NumLista_lprf = NumLista_lprf
         objListaPrecoReferFornInfo.CodForn_lprf = CodForn_lprf

@@ -2848,9 +2848,9 @@ Public MustInherit Class _ListaPrecoReferencia
     Public Function GetInfoData() As ListaPrecoReferenciaInfo
         Dim objListaPrecoReferenciaInfo As New ListaPrecoReferenciaInfo
 
-        ' The condition is false only when BOF and EOF are both true, which is an empty
-        ' recordset. In that case the object is returned with nothing copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when there is no current row, that is, when EOF or BOF
+        ' is set. In that case the object is returned with nothing copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objListaPrecoReferenciaInfo.NumLista_lpr = Me.NumLista_lpr
             objListaPrecoReferenciaInfo.Descricao_lpr = Me.Descricao_lpr
             ' Null columns are not copied, so the transfer object keeps its own default for

@@ -566,10 +566,10 @@ Public MustInherit Class _ListaPrecoReferenciaInfoObrigatorias
 
         Dim getdata As New ListaPrecoReferenciaInfoObrigatoriasInfo()
 
-        ' The condition is false only when the view is at both BOF and EOF, which is how ADO
-        ' reports an empty recordset. In that case the returned object keeps its default
-        ' values: Nothing for strings, 0 for the list number and the default date.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The condition is false when there is no current row, that is, when the view is at
+        ' BOF or EOF. In that case the returned object keeps its default values: Nothing for
+        ' strings, 0 for the list number and the default date.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             getdata.NumLista_lprio = CType(Me.NumLista_lprio, Int32)
             getdata.Campo_lprio = CType(Me.Campo_lprio, String)

@@ -1143,9 +1143,9 @@ MustInherit Public Class _ListaPrecoReferenciaObrasExcluidas
     Public Function GetInfoData() As ListaPrecoReferenciaObrasExcluidasInfo
         Dim info As ListaPrecoReferenciaObrasExcluidasInfo = New ListaPrecoReferenciaObrasExcluidasInfo
 
-        ' Copying is skipped only when BOF and EOF are both true, as ADO reports for an empty
-        ' set. The returned object then keeps the values it was created with.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' Copying is skipped when BOF or EOF is true, that is, when there is no current row.
+        ' The returned object then keeps the values it was created with.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             
             info.NumLista_lproe = Me.NumLista_lproe
             info.Empresa_lproe = Me.Empresa_lproe

@@ -1108,9 +1108,9 @@ Public MustInherit Class _LocalArmazenamento
 
         Dim objResult As LocalArmazenamentoInfo = New LocalArmazenamentoInfo()
 
-        ' An empty recordset has both EOF and BOF set, and then a blank info object is
-        ' returned. Any row position reads the current row.
-        If (Not CType(Me.DefaultView, RecordsetClass).EOF) OrElse (Not CType(Me.DefaultView, RecordsetClass).BOF) Then
+        ' With no current row, where EOF or BOF is set, a blank info object is
+        ' returned. Any other position reads the current row.
+        If (Not CType(Me.DefaultView, RecordsetClass).EOF) AndAlso (Not CType(Me.DefaultView, RecordsetClass).BOF) Then
 
             objResult.Cod_LocArm = Me.Cod_LocArm
             objResult.Descricao_LocArm = Me.Descricao_LocArm

@@ -1733,14 +1733,14 @@ Public MustInherit Class _LocalArquivoBancario
 
 
 	''' <summary>
-	''' Fields are copied unless both EOF and BOF are set, which in ADO marks an empty
-	''' recordset. In that case an info object with no values copied is returned.
+	''' Fields are copied only when there is a current row, that is, when neither EOF
+	''' nor BOF is set. Otherwise an info object with no values copied is returned.
 	''' </summary>
 	Public Function GetInfoData() As LocalArquivoBancarioInfo
 
 		Dim objLocalArquivoBancarioInfo As New LocalArquivoBancarioInfo
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objLocalArquivoBancarioInfo.NumLocArqBancario_clab = Me.NumLocArqBancario_clab
 			objLocalArquivoBancarioInfo.Descr_clab = Me.Descr_clab

@@ -1166,9 +1166,9 @@ Public MustInherit Class _LocalAtendimento
         ' Reads the current row into a new info object.
         Dim objLocalAtInfo As New LocalAtendimentoInfo
 
-        ' The condition is False only when BOF and EOF are both True, that is, when there are
-        ' no rows. In that case an info object with default values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' The condition is False when BOF or EOF is True, that is, when there is no current
+        ' row. In that case an info object with default values is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objLocalAtInfo.Num_Lca = Num_Lca
 

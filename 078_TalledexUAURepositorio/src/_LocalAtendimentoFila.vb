@@ -1292,9 +1292,9 @@ Public MustInherit Class _LocalAtendimentoFila
   Public Function GetInfoData() as LocalAtendimentoFilaInfo
     Dim objLocalAtendimentoFilaInfo as New LocalAtendimentoFilaInfo()
     
-    ' Fields are copied unless the view is both EOF and BOF, which is the case for an empty set.
-    ' On an empty set a fresh, unfilled info object is returned.
-    If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then       
+    ' Fields are copied only when there is a current row, that is, when the view is at neither
+    ' EOF nor BOF. With no current row, a fresh, unfilled info object is returned.
+    If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then       
       objLocalAtendimentoFilaInfo.Num_std = Me.Num_std
       objLocalAtendimentoFilaInfo.DataCad_std = Me.DataCad_std
       objLocalAtendimentoFilaInfo.Descr_std = Me.Descr_std

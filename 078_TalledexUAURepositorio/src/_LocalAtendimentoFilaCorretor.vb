@@ -1452,9 +1452,9 @@ Public MustInherit Class _LocalAtendimentoFilaCorretor
     Public Function GetInfoData() As LocalAtendimentoFilaCorretorInfo
         Dim objLocalAtendimentoFilaCorretorInfo as LocalAtendimentoFilaCorretorInfo = New LocalAtendimentoFilaCorretorInfo()
 
-        ' The copy is skipped only when EOF and BOF are both set, which happens on an empty
-        ' recordset. In every other case the current row's fields are read.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The copy is skipped when EOF or BOF is set, that is, when there is no current
+        ' row. In every other case the current row's fields are read.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objLocalAtendimentoFilaCorretorInfo.NumStd_sfc = Me.NumStd_sfc
             objLocalAtendimentoFilaCorretorInfo.DataCadStd_sfc = Me.DataCadStd_sfc
             objLocalAtendimentoFilaCorretorInfo.CodPes_sfc = Me.CodPes_sfc

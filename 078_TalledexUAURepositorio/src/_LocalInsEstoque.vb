@@ -686,9 +686,9 @@ Public MustInherit Class _LocalInsEstoque
 				Dim objLocalInsEstoqueInfo As LocalInsEstoqueInfo = New LocalInsEstoqueInfo()
 
 
-				' EOF and BOF are both true only on an empty recordset. In that case the Info is
+				' EOF or BOF is true when there is no current row. In that case the Info is
 				' returned with its default values.
-				If not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then 
+				If not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then 
 					
 					objLocalInsEstoqueInfo.Empresa_LocEst  = Me.Empresa_LocEst
 					objLocalInsEstoqueInfo.Obra_LocEst  = Me.Obra_LocEst

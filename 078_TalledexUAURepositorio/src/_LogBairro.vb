@@ -906,9 +906,9 @@ Inherits SqlClientEntity
 
     Public Function GetInfoData() As LogBairroInfo
         GetInfoData = New LogBairroInfo
-        ' An empty recordset has both EOF and BOF true. In that case an info object with default
+        ' With no current row, EOF or BOF is true. In that case an info object with default
         ' values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             GetInfoData.NumBrr_logBrr = NumBrr_logBrr
             GetInfoData.NumLogr_logBrr = NumLogr_logBrr
 

@@ -953,9 +953,9 @@ Public MustInherit Class _LogInconsistencia
 
     Public Function GetInfoData() As LogInconsistenciaInfo
         Dim objLogInconsistenciaInfo As LogInconsistenciaInfo = New LogInconsistenciaInfo
-        ' The recordset is empty only when BOF and EOF are both true. In that case the
-        ' returned info object holds only its defaults.
-        If (Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)) Then
+        ' There is no current row when BOF or EOF is true. In that case the returned
+        ' info object holds only its defaults.
+        If (Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)) Then
             objLogInconsistenciaInfo.NumInc_logi = Me.NumInc_logi
             objLogInconsistenciaInfo.NativoInc_logi = Me.NativoInc_logi
             objLogInconsistenciaInfo.Origem_logi = Me.Origem_logi

@@ -779,7 +779,7 @@ Public MustInherit Class _LogMotivoReconhecimentoJurosObra
     Public Function GetInfoData() As LogMotivoReconhecimentoJurosObraInfo
         Dim LogMotivoReconhecimentoJurosObra As New LogMotivoReconhecimentoJurosObraInfo
         ' When the view has no current row, a new info object with default values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             LogMotivoReconhecimentoJurosObra.CodMotivo_lmr = Me.CodMotivo_lmr
             LogMotivoReconhecimentoJurosObra.DescMotivo_lmr = Me.DescMotivo_lmr
         End If

@@ -1646,9 +1646,9 @@ Public MustInherit Class _LogPermissao
     Public Function GetInfoData() As LogPermissaoInfo
         Dim objLogPermissaoInfo As LogPermissaoInfo = New LogPermissaoInfo()
 
-        ' The test fails only when the recordset is at both BOF and EOF, meaning it has no rows.
-        ' In that case a new info object is returned with every field at its default value.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The test fails when the recordset is at BOF or EOF, meaning it has no current row. In
+        ' that case a new info object is returned with every field at its default value.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
         objLogPermissaoInfo.Num_LogPerm = Me.Num_LogPerm
         objLogPermissaoInfo.Atrib_LogPerm = Me.Atrib_LogPerm

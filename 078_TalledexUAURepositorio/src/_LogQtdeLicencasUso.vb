@@ -954,9 +954,9 @@ Public MustInherit Class _LogQtdeLicencasUso
     Public Function GetInfoData() As LogQtdeLicencasUsoInfo
 
         Dim objLogQtdeLicencasUsoInfo As New LogQtdeLicencasUsoInfo()
-        ' On an empty view, where both BOF and EOF are true, an object with default field
+        ' With no current row, where BOF or EOF is true, an object with default field
         ' values is returned.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
             objLogQtdeLicencasUsoInfo.Num_loglu = Me.Num_loglu
             objLogQtdeLicencasUsoInfo.NumLicencaUso_Loglu = Me.NumLicencaUso_Loglu
             objLogQtdeLicencasUsoInfo.DataCad_Loglu = Me.DataCad_Loglu

@@ -1550,10 +1550,10 @@ Public MustInherit Class _LogReconhecimentoControleFinanceiro
     ''' </summary>
     Public Function GetInfoData() As Talledex.UAU.Repositorio.LogReconhecimentoControleFinanceiroInfo
         Dim oLogReconhecimentoControleFinanceiroInfo As New LogReconhecimentoControleFinanceiroInfo
-        ' This condition is false only when the view is both BOF and EOF, meaning it holds no
-        ' rows. In that case the info object comes back with the values it was constructed
+        ' This condition is false when the view is at BOF or EOF, meaning it has no current
+        ' row. In that case the info object comes back with the values it was constructed
         ' with.
-        If ((Not DirectCast(Me.DefaultView, RecordsetClass).EOF) OrElse (Not DirectCast(Me.DefaultView, RecordsetClass).BOF)) Then
+        If ((Not DirectCast(Me.DefaultView, RecordsetClass).EOF) AndAlso (Not DirectCast(Me.DefaultView, RecordsetClass).BOF)) Then
             oLogReconhecimentoControleFinanceiroInfo.Num_lrcf = CType(Me.Num_lrcf, Int64)
             oLogReconhecimentoControleFinanceiroInfo.EmpresaEs_lrcf = CType(Me.EmpresaEs_lrcf, Int16)
             oLogReconhecimentoControleFinanceiroInfo.BancoEs_lrcf = CType(Me.BancoEs_lrcf, Int16)

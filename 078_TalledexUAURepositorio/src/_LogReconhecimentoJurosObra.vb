@@ -1090,9 +1090,9 @@ Public MustInherit Class _LogReconhecimentoJurosObra
 
 	Public Overloads Function GetInfoData() As LogReconhecimentoJurosObraInfo
 		Dim objInfo As New LogReconhecimentoJurosObraInfo
-		' The fields are copied unless BOF and EOF are both true, which means the recordset is
-		' empty. In that case the info keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when neither BOF nor EOF is true, that is, when there is
+		' a current row. Otherwise the info keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Num_lrjo = Me.Num_lrjo
 			objInfo.CodMotivo_lrjo = Me.CodMotivo_lrjo
 			objInfo.NumRjo_lrjo = Me.NumRjo_lrjo

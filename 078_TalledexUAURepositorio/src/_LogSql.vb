@@ -1501,9 +1501,9 @@ Public MustInherit Class _LogSql
     Public Function GetInfoData() As LogSqlInfo
         Dim objLogSqlInfo As New LogSqlInfo
 
-        ' Both EOF and BOF are true only when there are no rows. In that case an empty
+        ' EOF or BOF is true when there is no current row. In that case an empty
         ' LogSqlInfo with default values is returned instead of throwing.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             ' Unlike AddNew, the key is copied, so the returned info object can be passed back
             ' to Alter or Delete.

@@ -664,7 +664,7 @@ Public Function GetInfoData() As LogUAUApiInfo
 
 	Dim objLogUAUApiInfo As New LogUAUApiInfo
 
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objLogUAUApiInfo.Id_luapi = Me.Id_luapi
 		objLogUAUApiInfo.Log_luapi = Me.Log_luapi
 	End If

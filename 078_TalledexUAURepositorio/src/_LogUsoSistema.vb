@@ -576,9 +576,9 @@ Public MustInherit Class _LogUsoSistema
 
         Dim objLogUsoSistemaInfo As LogUsoSistemaInfo = New LogUsoSistemaInfo
 
-        ' Fields are copied unless the recordset is empty, where BOF and EOF are both true. In
-        ' that case a blank info is returned.
-        If (DefaultView.EOF = False) OrElse (DefaultView.BOF = False) Then
+        ' Fields are copied only when there is a current row, that is, when neither BOF nor
+        ' EOF is true. Otherwise a blank info is returned.
+        If (DefaultView.EOF = False) AndAlso (DefaultView.BOF = False) Then
 
             objLogUsoSistemaInfo.Modulo_lus = Me.Modulo_lus
             objLogUsoSistemaInfo.Usuario_lus = Me.Usuario_lus

@@ -1091,14 +1091,14 @@ Partial Public MustInherit Class _LogWebhook
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When both EOF and BOF are true, the recordset
-    ''' is empty and the info keeps its defaults.
+    ''' Copies the current row into a new info object. When EOF or BOF is true, there is no current
+    ''' row and the info keeps its defaults.
     ''' </summary>
     Public Function GetInfoData() As LogWebhookInfo
 
         Dim nlogwebhookInfo As New LogWebhookInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             nlogwebhookInfo.Codigo_logwk = Me.Codigo_logwk
             nlogwebhookInfo.Data_logwk = Me.Data_logwk

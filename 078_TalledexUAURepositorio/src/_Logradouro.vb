@@ -965,9 +965,9 @@ Public Function GetInfoData() As LogradouroInfo
 
 Dim info As New LogradouroInfo()
 	
-	' This is false only when the set is both at EOF and at BOF, which happens when it has no
-	' rows; in that case the returned info keeps its defaults.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	' This is false when the set is at EOF or at BOF, which happens when it has no current
+	' row; in that case the returned info keeps its defaults.
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		info.Num_logr = Num_logr
 		' Null columns are not copied, so the matching info fields keep their defaults.
 		If MyBase.IsColumnNull("Desc_Logr") Then

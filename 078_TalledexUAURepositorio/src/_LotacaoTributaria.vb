@@ -1609,9 +1609,9 @@ Public MustInherit Class _LotacaoTributaria
 	Public Function GetInfoData() As LotacaoTributariaInfo
 		Dim objLotacaoTributariaInfo As LotacaoTributariaInfo = new LotacaoTributariaInfo
 		
-		' The block is skipped only when the view is at BOF and EOF together, which is the
-		' empty-recordset case. Then an info holding default values is returned.
-		If(Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF)Then
+		' The block is skipped when there is no current row, that is, when the view is at
+		' BOF or EOF. Then an info holding default values is returned.
+		If(Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF)Then
 
 			objLotacaoTributariaInfo.Num_LotTrib = Me.Num_LotTrib
 			objLotacaoTributariaInfo.EmpObr_LotTrib = Me.EmpObr_LotTrib

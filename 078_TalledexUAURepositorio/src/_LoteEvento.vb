@@ -2077,10 +2077,10 @@ Public MustInherit Class _LoteEvento
         Dim infoData As LoteEventoInfo = New LoteEventoInfo
 
 
-        ' The body runs unless EOF and BOF are both true, which only happens when the
-        ' recordset is empty. An empty recordset returns an info object with every member at
-        ' its default value.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The body runs only when neither EOF nor BOF is true, that is, when there is a
+        ' current row. With no current row, an info object with every member at its default
+        ' value is returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 
             infoData.NumLote_lotEvt = Me.NumLote_lotEvt
 

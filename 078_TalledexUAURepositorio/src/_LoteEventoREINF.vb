@@ -2085,9 +2085,9 @@ Public MustInherit Class _LoteEventoREINF
 		Dim objDTO As LoteEventoREINFInfo
 
 		objDTO = New LoteEventoREINFInfo
-		' The fields are filled unless the view is at BOF and EOF together, which is the case
-		' for an empty recordset. Then the DTO is returned with only its defaults.
-		If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = False OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = False Then 'O último registro nunca vai ser o EOF
+		' The fields are filled only when there is a current row, that is, when the view is
+		' at neither BOF nor EOF. Otherwise the DTO is returned with only its defaults.
+		If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = False Then 'O último registro nunca vai ser o EOF
 			objDTO.NumLote_loevtr = Me.NumLote_loevtr
 			objDTO.DataGeracao_loevtr = Me.DataGeracao_loevtr
 			' For NULL columns, the DTO field is left as a new DTO has it, and no value is

@@ -987,8 +987,9 @@ Public MustInherit Class _LoteManifestoEletronico
 
     Public Function GetInfoData() As LoteManifestoEletronicoInfo
         Dim objLoteManifestoEletronicoInfo As LoteManifestoEletronicoInfo = New LoteManifestoEletronicoInfo
-        ' An empty set, where both BOF and EOF hold, returns an info object with no values copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row, where BOF or EOF holds, an info object with no values copied is
+        ' returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objLoteManifestoEletronicoInfo.NumLote_loevtr = Me.NumLote_loevtr
             objLoteManifestoEletronicoInfo.DataGeracao_loevtr = Me.DataGeracao_loevtr
             ' A null date is not copied, so that field keeps whatever a new info object starts

@@ -1723,7 +1723,7 @@ Public MustInherit Class _Mail
 
         Dim objMailInfo As New MailInfo
 
-        If (Not (Me.DefaultView.EOF) OrElse Not Me.DefaultView.BOF) Then
+        If (Not (Me.DefaultView.EOF) AndAlso Not Me.DefaultView.BOF) Then
 
             objMailInfo.To_mail = Me.To_mail
             objMailInfo.From_mail = Me.From_mail

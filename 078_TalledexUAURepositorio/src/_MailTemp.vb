@@ -919,14 +919,14 @@ End Class
     End Sub
 
     ''' <summary>
-    ''' An empty set, where EOF and BOF are both true, yields an info object with default
-    ''' values. Otherwise the current row's values are copied.
+    ''' With no current row, where EOF or BOF is true, it yields an info object with
+    ''' default values. Otherwise the current row's values are copied.
     ''' </summary>
     Public Function GetInfoData() As MailTempInfo
 
         Dim objMailTempInfo As New MailTempInfo
 
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objMailTempInfo.To_mtmp = To_mtmp
             objMailTempInfo.From_mtmp = From_mtmp

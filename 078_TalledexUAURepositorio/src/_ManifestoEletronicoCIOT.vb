@@ -523,9 +523,9 @@ Public MustInherit Class _ManifestoEletronicoCIOT
 
 	Public Function GetInfoData() As ManifestoEletronicoCIOTInfo
 		Dim objInfo As ManifestoEletronicoCIOTInfo = New ManifestoEletronicoCIOTInfo()
-		' The condition is False only when the recordset is both at BOF and at EOF, which means it
-		' has no rows. In that case an info with default field values is returned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The condition is False when the recordset is at BOF or at EOF, which means it has no
+		' current row. In that case an info with default field values is returned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Num_meciot = Me.Num_meciot
 			objInfo.EmpresaMe_meciot = Me.EmpresaMe_meciot
 			objInfo.NumMe_meciot = Me.NumMe_meciot

@@ -533,7 +533,7 @@ Public MustInherit Class _ManifestoEletronicoCarregamento
     ''' </summary>
     Public Function GetInfoData() As ManifestoEletronicoCarregamentoInfo
         Dim objManifestoEletronicoCarregamentoInfo As ManifestoEletronicoCarregamentoInfo = New ManifestoEletronicoCarregamentoInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		
 			objManifestoEletronicoCarregamentoInfo.Num_mec = Me.Num_mec  
 			objManifestoEletronicoCarregamentoInfo.EmpresaMe_mec = Me.EmpresaMe_mec  

@@ -988,9 +988,9 @@ Public MustInherit Class _ManifestoEletronicoContratante
 
     Public Function GetInfoData() As ManifestoEletronicoContratanteInfo
 		Dim _infodata As ManifestoEletronicoContratanteInfo = New ManifestoEletronicoContratanteInfo() 
-		' EOF and BOF are both true only when there are no rows. In that case the returned info
-		' keeps its default values.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' EOF or BOF is true when there is no current row. In that case the returned info keeps
+		' its default values.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			_infodata.Num_mec = Me.Num_mec
 			_infodata.EmpresaMe_mec = Me.EmpresaMe_mec
 			_infodata.NumMe_mec = Me.NumMe_mec

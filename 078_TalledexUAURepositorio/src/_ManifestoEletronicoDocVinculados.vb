@@ -1138,10 +1138,10 @@ Public MustInherit Class _ManifestoEletronicoDocVinculados
 
         objManifestoEletronicoDocVinculadosInfo = New ManifestoEletronicoDocVinculadosInfo()
 
-        ' BOF and EOF together mean the set is empty, and the info is returned with its default
+        ' BOF or EOF means there is no current row, and the info is returned with its default
         ' values.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
-		'lista vazia
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
+		'sem registro corrente
 		Else
 			objManifestoEletronicoDocVinculadosInfo.Num_medv = Me.Num_medv
 			objManifestoEletronicoDocVinculadosInfo.NumMemd_medv = Me.NumMemd_medv

@@ -1125,14 +1125,14 @@ Public MustInherit Class _ManifestoEletronicoDocVinculadosEnt
        End Sub
 
        ''' <summary>
-       ''' When the view has no rows (BOF and EOF both true), the info object is returned with its
-       ''' defaults. Otherwise the current row is copied.
+       ''' When the view has no current row (BOF or EOF true), the info object is returned with
+       ''' its defaults. Otherwise the current row is copied.
        ''' </summary>
        Public Function GetInfoData() As ManifestoEletronicoDocVinculadosEntInfo
 
            Dim objManifestoEletronicoDocVinculadosEntInfo As ManifestoEletronicoDocVinculadosEntInfo = New ManifestoEletronicoDocVinculadosEntInfo()
 
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objManifestoEletronicoDocVinculadosEntInfo.Num_medve = Me.Num_medve 
 			objManifestoEletronicoDocVinculadosEntInfo.NumMemd_medve = Me.NumMemd_medve 

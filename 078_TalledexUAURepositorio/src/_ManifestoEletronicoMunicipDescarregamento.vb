@@ -482,9 +482,9 @@ Public MustInherit Class _ManifestoEletronicoMunicipDescarregamento
 
         Dim objManifestoEletronicoMunicipDescarregamentoInfo As New Talledex.UAU.Repositorio.ManifestoEletronicoMunicipDescarregamentoInfo()
 
-        ' For an empty view both flags are set, and the returned info keeps its default zero
-        ' values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row, where one of the flags is set, the returned info keeps its
+        ' default zero values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objManifestoEletronicoMunicipDescarregamentoInfo.Num_memd = Me.Num_memd
 

@@ -1116,9 +1116,9 @@ Public MustInherit Class _ManifestoEletronicoPercurso
 
 		Dim objManifestoEletronicoPercursoInfo As New ManifestoEletronicoPercursoInfo()
 
-		' When the view is at both BOF and EOF, no row is loaded and an Info with default
+		' When the view is at BOF or EOF, no row is current and an Info with default
 		' values is returned.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
 			objManifestoEletronicoPercursoInfo.Num_mep = Me.Num_mep
 			objManifestoEletronicoPercursoInfo.EmpresaMe_mep = Me.EmpresaMe_mep

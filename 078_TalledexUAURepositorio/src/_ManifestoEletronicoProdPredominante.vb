@@ -942,9 +942,9 @@ Public MustInherit Class _ManifestoEletronicoProdPredominante
 
     Public Function GetInfoData() As ManifestoEletronicoProdPredominanteInfo
         Dim objManifestoEletronicoProdPredominanteInfo = New ManifestoEletronicoProdPredominanteInfo
-        ' Fields are copied unless the view is at both BOF and EOF, as with no rows. In that case
-        ' the returned object keeps its default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the returned object keeps its default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objManifestoEletronicoProdPredominanteInfo.EmpresaMe_mepp = Me.EmpresaMe_mepp
             objManifestoEletronicoProdPredominanteInfo.NumMe_mepp = Me.NumMe_mepp
             objManifestoEletronicoProdPredominanteInfo.NumNF_mepp = Me.NumNF_mepp

@@ -1733,9 +1733,9 @@ Public MustInherit Class _ManifestoEletronicoValePedagio
 
         With Me
 
-            ' With no rows the view is both BOF and EOF, and an info object with default values is
-            ' returned.
-            If Not (.DefaultView.EOF AndAlso .DefaultView.BOF) Then
+            ' With no current row the view is at BOF or EOF, and an info object with default
+            ' values is returned.
+            If Not (.DefaultView.EOF OrElse .DefaultView.BOF) Then
 
                 infoOBJ.Num_mevp = Me.Num_mevp
                 infoOBJ.EmpresaMe_mevp = Me.EmpresaMe_mevp

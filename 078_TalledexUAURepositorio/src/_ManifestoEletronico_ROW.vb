@@ -513,10 +513,10 @@ Partial Public MustInherit Class _ManifestoEletronico
         ' not change what was returned.
         Dim objManifestoEletronicoInfo As ManifestoEletronicoInfo = New ManifestoEletronicoInfo()
 
-        ' This is false only when EOF and BOF are both true, which is the empty-recordset
-        ' case. The method then returns a new info object with every property left at its
+        ' This is false when there is no current row, that is, when EOF or BOF is set.
+        ' The method then returns a new info object with every property left at its
         ' default.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objManifestoEletronicoInfo.Empresa_me = Me.Empresa_me
 
@@ -795,7 +795,7 @@ Partial Public MustInherit Class _ManifestoEletronico
 
         End If
 
-        ' The object is always returned and never Nothing, even when the recordset is empty.
+        ' The object is always returned and never Nothing, even when there is no current row.
         Return objManifestoEletronicoInfo
 
     End Function

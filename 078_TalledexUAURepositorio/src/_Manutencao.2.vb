@@ -227,9 +227,9 @@ Partial Public Class _Manutencao
     Public Function GetInfoData() As ManutencaoInfo
         Dim objManutencaoInfo As ManutencaoInfo = New ManutencaoInfo
 
-        ' The block is skipped only when EOF and BOF are both set, which in ADO means there
-        ' are no rows. In that case an info with no fields set is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF
+        ' The block is skipped when there is no current row, that is, when EOF or BOF is
+        ' set. In that case an info with no fields set is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF
             objManutencaoInfo.Num_Mnt = Me.Num_Mnt
             objManutencaoInfo.NumPat_Mnt = Me.NumPat_Mnt
             If Me.IsColumnNull(ColumnNames.Empresa_Mnt) Then

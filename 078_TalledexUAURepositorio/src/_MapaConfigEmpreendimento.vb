@@ -1496,14 +1496,14 @@ Private _joins As JoinsProxy
     End Sub
 
     ''' <summary>
-    ''' This copies the current row into a new info object. Copying is skipped only when BOF and
-    ''' EOF are both set, which is the state ADO reports for an empty recordset. In that case
-    ''' the returned info keeps its default values.
+    ''' This copies the current row into a new info object. Copying is skipped when BOF or EOF
+    ''' is set, that is, when there is no current row. In that case the returned info keeps its
+    ''' default values.
     ''' </summary>
     Public Function GetInfoData() As MapaConfigEmpreendimentoInfo
         GetInfoData = New MapaConfigEmpreendimentoInfo()
 
-        If (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF <> True) OrElse (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF <> True) Then
+        If (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF <> True) AndAlso (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF <> True) Then
 
             GetInfoData.Num_mce = Me.Num_mce
             GetInfoData.NumMapa_mce = Me.NumMapa_mce

@@ -565,9 +565,9 @@ End Sub
    Public Function GetInfoData() As MapaConfigEmpreendimentoEnderecoInfo
 
        Dim MapaConfigEmpreendimentoEnderecoInfoObj As New MapaConfigEmpreendimentoEnderecoInfo()
-       ' The copy is skipped only when EOF and BOF are both set, which means an empty recordset.
-       ' In that case a default info object is returned.
-       If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+       ' The copy is skipped when EOF or BOF is set, that is, when there is no current row. In
+       ' that case a default info object is returned.
+       If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		MapaConfigEmpreendimentoEnderecoInfoObj.Num_mcee = Me.Num_mcee
 

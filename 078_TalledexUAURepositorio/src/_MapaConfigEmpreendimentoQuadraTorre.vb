@@ -2046,9 +2046,9 @@ Public MustInherit Class _MapaConfigEmpreendimentoQuadraTorre
 	''' <returns>MapaConfigEmpreendimentoQuadraTorreInfo</returns>
 	Public Function GetInfoData() As MapaConfigEmpreendimentoQuadraTorreInfo
 		Dim objMapaConfigEmpreendimentoQuadraTorreInfo As New MapaConfigEmpreendimentoQuadraTorreInfo
-		' This is false only when BOF and EOF are both set, which means the set is empty. The
+		' This is false when BOF or EOF is set, that is, when there is no current row. The
 		' info is then returned with only its own initial values.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objMapaConfigEmpreendimentoQuadraTorreInfo.Num_mceqt = Me.Num_mceqt
 			objMapaConfigEmpreendimentoQuadraTorreInfo.NumConfigEmpreendimento_mceqt = Me.NumConfigEmpreendimento_mceqt
 			objMapaConfigEmpreendimentoQuadraTorreInfo.CodUso_mceqt = Me.CodUso_mceqt

@@ -1005,15 +1005,15 @@ Public MustInherit Class _MapaDemonstrativoParte
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. If the row set is both at BOF and at EOF,
-    ''' which is the case when it is empty, the info object comes back with no fields assigned.
+    ''' Copies the current row into a new info object. If the row set is at BOF or at EOF, so
+    ''' that there is no current row, the info object comes back with no fields assigned.
     ''' </summary>
     Public Function GetInfoData() As MapaDemonstrativoParteInfo
 
         Dim objMapaDemonstrativoParteInfo As MapaDemonstrativoParteInfo = New MapaDemonstrativoParteInfo
 
-        ' The check uses OrElse, so any row set that is not both at BOF and at EOF is read.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' The check uses AndAlso, so a row set is read only when it is at neither BOF nor EOF.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
             objMapaDemonstrativoParteInfo.CodigoDem_mdemp = Me.CodigoDem_mdemp
 
             objMapaDemonstrativoParteInfo.Parte_mdemp = Me.Parte_mdemp

@@ -1255,9 +1255,9 @@ Public MustInherit Class _MapaObra
 
         Dim objMapaObraInfo As New MapaObraInfo()
 
-        ' The fields are filled unless BOF and EOF are both true, which is an empty recordset. In
-        ' that case the returned info keeps its default values.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The fields are filled only when neither BOF nor EOF is true, that is, when there is a
+        ' current row. Otherwise the returned info keeps its default values.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objMapaObraInfo.Empresa_mpobr = Me.Empresa_mpobr
             objMapaObraInfo.Obra_mpobr = Me.Obra_mpobr
             objMapaObraInfo.NumMpj_mpobr = Me.NumMpj_mpobr

@@ -1865,10 +1865,9 @@ Public MustInherit Class _MapaOrcamento
     ''' </summary>
     Public Function GetInfoData() As MapaOrcamentoInfo
         Dim objInfo As MapaOrcamentoInfo = New MapaOrcamentoInfo()
-        ' The condition fails only when BOF and EOF are both true, which is the case for an
-        ' empty recordset. Then a fresh info object is returned with every field left at its
-        ' default.
-        If ((Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF)) Then
+        ' The condition fails when BOF or EOF is true, that is, when there is no current
+        ' row. Then a fresh info object is returned with every field left at its default.
+        If ((Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF)) Then
             objInfo.NumMpj_mpoc = Me.NumMpj_mpoc
             objInfo.Num_mpoc = Me.Num_mpoc
             objInfo.MesReferencia_mpoc = Me.MesReferencia_mpoc

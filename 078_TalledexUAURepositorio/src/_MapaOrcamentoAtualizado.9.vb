@@ -19,11 +19,10 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
         ' and never Nothing, even when there is nothing to copy.
         Dim info As New MapaOrcamentoAtualizadoInfo
 
-        ' In ADODB, EOF and BOF are both true only when the view has no rows. This condition skips
-        ' the copy just in that case, and the caller gets an info with no fields set from the
-        ' data. Because of OrElse, a view with rows is read even when only one of the two flags is
-        ' set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' In ADODB, EOF or BOF is true when the view has no current row. This condition skips the
+        ' copy just in that case, and the caller gets an info with no fields set from the data.
+        ' Because of AndAlso, the view is read only when neither flag is set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' Columns are copied one by one in table order. A column added to the table has to be
             ' added here too, or its value never reaches the info.

@@ -69,10 +69,10 @@ Partial Public MustInherit Class _MapaProjeto
 	Public Function GetInfoData() As MapaProjetoInfo
 		Dim objMapaProjetoInfo As MapaProjetoInfo = New MapaProjetoInfo
 		
-        ' The test fails only when BOF and EOF are both true, which ADO reports for an empty
-        ' recordset. In that case an empty MapaProjetoInfo with default field values is returned
-        ' instead of raising an error.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' The test fails when BOF or EOF is true, that is, when there is no current row. In that
+        ' case an empty MapaProjetoInfo with default field values is returned instead of raising
+        ' an error.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
 			objMapaProjetoInfo.Num_mpprj = Me.Num_mpprj 
 			objMapaProjetoInfo.Empresa_mpprj = Me.Empresa_mpprj 
 			objMapaProjetoInfo.Descr_mpprj = Me.Descr_mpprj 

@@ -1608,9 +1608,9 @@ Public MustInherit Class _MaquinetasCartao
 
         Dim objMaquinetasCartaoInfo As MaquinetasCartaoInfo = New MaquinetasCartaoInfo() ' Estanciando Info
 
-        ' When both EOF and BOF are set there is no current row, and a fresh info with default
-        ' values is returned instead of reading columns.
-        If MyBase.DefaultView.EOF And MyBase.DefaultView.BOF Then Return objMaquinetasCartaoInfo
+        ' When EOF or BOF is set there is no current row, and a fresh info with default values
+        ' is returned instead of reading columns.
+        If MyBase.DefaultView.EOF Or MyBase.DefaultView.BOF Then Return objMaquinetasCartaoInfo
         
         objMaquinetasCartaoInfo.Num_mac = Num_mac
                 

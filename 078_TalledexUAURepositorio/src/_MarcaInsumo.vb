@@ -1110,10 +1110,10 @@ Public MustInherit Class _MarcaInsumo
     Public Function GetInfoData() As MarcaInsumoInfo
 
         Dim objInfo As New MarcaInsumoInfo
-        ' Fields are copied unless the view is at both BOF and EOF at once, which is an empty set.
-        ' In that case a blank MarcaInsumoInfo is returned. Null optional columns are left unset
-        ' on the returned object.
-        If Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF Then
+        ' Fields are copied only when there is a current row, that is, when the view is at neither
+        ' BOF nor EOF. Otherwise a blank MarcaInsumoInfo is returned. Null optional columns are
+        ' left unset on the returned object.
+        If Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF Then
             objInfo.Codigo_Mar = Me.Codigo_Mar
             objInfo.Descricao_Mar = Me.Descricao_Mar
             If MyBase.IsColumnNull(ColumnNames.UsrAlt_Mar) Then

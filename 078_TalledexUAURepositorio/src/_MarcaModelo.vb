@@ -421,12 +421,12 @@ Public MustInherit Class _MarcaModelo
 	End Sub
 
 	''' <summary>
-	''' The guard is false only when the cursor is at both EOF and BOF. In that case a blank info
-	''' object is returned.
+	''' The guard is false when the cursor is at EOF or BOF, that is, when there is no current
+	''' row. In that case a blank info object is returned.
 	''' </summary>
 	Public Function GetInfoData() As MarcaModeloInfo
 		Dim objMarcaModeloInfo As MarcaModeloInfo = New MarcaModeloInfo()
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objMarcaModeloInfo.Codigo_marc = Me.Codigo_marc
 			objMarcaModeloInfo.Desc_marc = Me.Desc_marc
 			If Me.IsColumnNull("Anexos_marc") Then

@@ -1323,14 +1323,14 @@ Public MustInherit Class _MascaraGeralEmpresa
 	End Sub
 
 	''' <summary>
-	''' With no current row (the view is both BOF and EOF), the Info comes back with no values
+	''' With no current row (the view is at BOF or EOF), the Info comes back with no values
 	''' copied. When UsrCad_mge or Anexos_mge is NULL, that member is left unset on the returned
 	''' Info.
 	''' </summary>
 	Public Function GetInfoData() As MascaraGeralEmpresaInfo
 		Dim objMascaraGeralEmpresaInfo As MascaraGeralEmpresaInfo = New MascaraGeralEmpresaInfo()
 
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objMascaraGeralEmpresaInfo.Empresa_mge = Me.Empresa_mge
 			objMascaraGeralEmpresaInfo.Ano_mge = Me.Ano_mge
 			objMascaraGeralEmpresaInfo.NumMsc_mge = Me.NumMsc_mge

@@ -1888,9 +1888,9 @@ Public MustInherit Class _MascaraPlcEmp
 
 	Public Function GetInfoData() As MascaraPlcEmpInfo
 		Dim objInfo As New MascaraPlcEmpInfo()
-		' The Info stays empty only when the view is at both BOF and EOF, which is the case
-		' for an empty recordset.
-		If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+		' The Info stays empty when there is no current row, that is, when the view is at
+		' BOF or EOF.
+		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 			objInfo.Num_msc = Num_msc
 			objInfo.Ano_msc = Ano_msc
 			objInfo.Mascara_msc = Mascara_msc

@@ -1518,9 +1518,9 @@ Public MustInherit Class _MedicaoPL
     Public Function GetInfoData() As MedicaoPLInfo
         Dim objMedicaoPLInfo As New MedicaoPLInfo()
 
-        ' On an empty set EOF and BOF are both true, so the fields are skipped and an Info with
+        ' With no current row EOF or BOF is true, so the fields are skipped and an Info with
         ' default values is returned.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objMedicaoPLInfo.Empresa_medpl = Me.Empresa_medpl
             objMedicaoPLInfo.Obra_medpl = Me.Obra_medpl
             objMedicaoPLInfo.CodCont_medpl = Me.CodCont_medpl

@@ -2996,14 +2996,13 @@ Public MustInherit Class _Medicoes
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. EOF and BOF together mean there are no
-	''' rows; in that case an info object with nothing assigned is returned instead of reading a
-	''' row.
+	''' Copies the current row into a new info object. EOF or BOF means there is no current row;
+	''' in that case an info object with nothing assigned is returned instead of reading a row.
 	''' </summary>
 	Public Function GetInfoData() As MedicoesInfo
 		Dim objMedicoesInfo As New MedicoesInfo()
 
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 			Return objMedicoesInfo
 		End If
 

@@ -597,9 +597,9 @@ Public MustInherit Class _MedicoesPagamentos
 
 	Public Function GetInfoData() As MedicoesPagamentosInfo
 		Dim objMedicoesPagamentosInfo As New MedicoesPagamentosInfo()
-		' The fields are read unless the recordset is both EOF and BOF, which is the empty case.
-		' On an empty recordset a default-valued Info is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The fields are read only when there is a current row, that is, when the recordset is
+		' at neither EOF nor BOF. With no current row, a default-valued Info is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objMedicoesPagamentosInfo.Empresa_medpag = Empresa_medpag
 			objMedicoesPagamentosInfo.CodCont_medpag = CodCont_medpag
 			objMedicoesPagamentosInfo.NumMed_medpag = NumMed_medpag

@@ -1306,9 +1306,9 @@ Public MustInherit Class _MedicoesProjetadas
 
 	Public Function GetInfoData() As MedicoesProjetadasInfo
 		Dim objMedicoesProjetadasInfo As New MedicoesProjetadasInfo
-		' The test passes unless the recordset is empty, that is, both BOF and EOF. When empty,
-		' the returned object keeps its default values.
-		If (Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)) Then
+		' The test passes only when there is a current row, that is, when neither BOF nor EOF
+		' is set. Otherwise the returned object keeps its default values.
+		If (Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)) Then
 			objMedicoesProjetadasInfo.Empresa_medproj = Me.Empresa_medproj 
 			objMedicoesProjetadasInfo.CodCont_medproj = Me.CodCont_medproj 
 			objMedicoesProjetadasInfo.Num_medproj = Me.Num_medproj 

@@ -424,9 +424,9 @@ Public MustInherit Class _MeiosDeRecebimento
     Public Function GetInfoData() As MeiosDeRecebimentoInfo
         Dim objInfo As MeiosDeRecebimentoInfo = New MeiosDeRecebimentoInfo()
 
-        ' Fields are copied unless the view is at both BOF and EOF, which means it is empty. In
-        ' that case an info object with default values is returned.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise an info object with default values is returned.
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             objInfo.Num_Mdr = Me.Num_Mdr
             objInfo.Descricao_Mdr = Me.Descricao_Mdr
             objInfo.AtInat_Mdr = Me.AtInat_Mdr

@@ -850,9 +850,9 @@ Public MustInherit Class _MensBoleto
 
     Public Function GetInfoData() As MensBoletoInfo
         Dim objMensBoletoInfo As New MensBoletoInfo
-        ' Fields are read unless BOF and EOF are both true, which is the empty recordset. In that
-        ' case an info with no values set is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read only when neither BOF nor EOF is true, that is, when there is a current
+        ' row. Otherwise an info with no values set is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objMensBoletoInfo.Empresa_mbl = Me.Empresa_mbl
             objMensBoletoInfo.Banco_mbl = Me.Banco_mbl
 

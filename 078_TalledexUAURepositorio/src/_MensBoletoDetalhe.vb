@@ -1573,9 +1573,9 @@ Public MustInherit Class _MensBoletoDetalhe
 
 		Dim obj As MensBoletoDetalheInfo = New MensBoletoDetalheInfo()
 
-		' The object is left unpopulated only when the view is at both BOF and EOF. Otherwise
-		' the current fields are copied.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The object is left unpopulated when the view is at BOF or EOF, that is, when there
+		' is no current row. Otherwise the current fields are copied.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			obj.Empresa_mbd = Me.Empresa_mbd
 			obj.Banco_mbd = Me.Banco_mbd

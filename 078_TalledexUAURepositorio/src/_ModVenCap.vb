@@ -1095,9 +1095,9 @@ Public MustInherit Class _ModVenCap
     Public Function GetInfoData() As ModVenCapInfo
         Dim informacao As New ModVenCapInfo
 
-        ' This is false only when BOF and EOF are both set, that is, when there are no rows. In
-        ' that case an info with no fields copied is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when BOF or EOF is set, that is, when there is no current row. In that
+        ' case an info with no fields copied is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 
             informacao.NumMven_mvc = Me.NumMven_mvc

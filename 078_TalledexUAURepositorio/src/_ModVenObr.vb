@@ -1476,9 +1476,9 @@ Public MustInherit Class _ModVenObr
     Public Function GetInfoData() As ModVenObrInfo
         Dim objModVenObrInfo As New ModVenObrInfo()
 
-        ' The condition is False only when the view is at both EOF and BOF. In that case the
-        ' method returns a new info with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is False when the view is at EOF or BOF, that is, when there is no
+        ' current row. In that case the method returns a new info with default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objModVenObrInfo.NumMven_MvObr = Me.NumMven_MvObr
             objModVenObrInfo.Empresa_MvObr = Me.Empresa_MvObr

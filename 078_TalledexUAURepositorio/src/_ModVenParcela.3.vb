@@ -452,12 +452,12 @@ Partial Public MustInherit Class _ModVenParcela
     End Try
   End Sub
   ''' <summary>
-  ''' A new, unfilled info object is returned when the view is both at EOF and at BOF, as with an
-  ''' empty set.
+  ''' A new, unfilled info object is returned when the view is at EOF or at BOF, so that there is
+  ''' no current row.
   ''' </summary>
   Public Function GetInfoData() As ModVenParcelaInfo
     Dim objModVenParcelaInfo As New ModVenParcelaInfo
-    If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+    If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
       objModVenParcelaInfo.NumMven_MvPar = NumMven_MvPar
       objModVenParcelaInfo.Num_MvPar = Num_MvPar
       objModVenParcelaInfo.TipoPar_MvPar = TipoPar_MvPar

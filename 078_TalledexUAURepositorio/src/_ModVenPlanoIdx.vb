@@ -534,9 +534,9 @@ Public MustInherit Class _ModVenPlanoIdx
 
         Dim objModVenPlanoIdxInfo As ModVenPlanoIdxInfo = New ModVenPlanoIdxInfo
 
-        ' This is false only when the view is at both BOF and EOF, which is an empty row set. In
-        ' that case the returned object has nothing copied into it.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' This is false when the view is at BOF or EOF, that is, when there is no current row.
+        ' In that case the returned object has nothing copied into it.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 				objModVenPlanoIdxInfo.NumMven_MvIdx = NumMven_MvIdx
 				objModVenPlanoIdxInfo.NumPlano_MvIdx = NumPlano_MvIdx
 				objModVenPlanoIdxInfo.CodIdx_MvIdx = CodIdx_MvIdx

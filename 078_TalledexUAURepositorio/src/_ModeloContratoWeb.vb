@@ -1150,8 +1150,8 @@ Public MustInherit Class _ModeloContratoWeb
        Public Function GetInfoData() As ModeloContratoWebInfo
            Dim objModeloContratoWebInfo As New ModeloContratoWebInfo
 
-           ' When the view is at both BOF and EOF, the returned object keeps its default values.
-           If MyBase.DefaultView.EOF() = False OrElse MyBase.DefaultView.BOF() = False Then
+           ' When the view is at BOF or EOF, the returned object keeps its default values.
+           If MyBase.DefaultView.EOF() = False AndAlso MyBase.DefaultView.BOF() = False Then
                objModeloContratoWebInfo.Num_mcw = Me.Num_mcw
 
                objModeloContratoWebInfo.NomeDoc_mcw = Me.NomeDoc_mcw

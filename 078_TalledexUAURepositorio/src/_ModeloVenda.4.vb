@@ -301,9 +301,9 @@ Partial Public MustInherit Class _ModeloVenda
     ''' <return>Retorna um objeto ModeloVendaInfo</return>
     Public Function GetInfoData() As ModeloVendaInfo
         Dim objModeloVendaInfo As New ModeloVendaInfo
-        ' Only a view that is both EOF and BOF, meaning it has no rows, skips the copy. The
-        ' caller then gets a new, unfilled ModeloVendaInfo, never Nothing.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' A view at EOF or BOF, meaning it has no current row, skips the copy. The caller
+        ' then gets a new, unfilled ModeloVendaInfo, never Nothing.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objModeloVendaInfo.Num_Mven = Me.Num_Mven
             objModeloVendaInfo.Descricao_Mven = Me.Descricao_Mven

@@ -1009,9 +1009,9 @@ Public MustInherit Class _ModeloVendaImposto
 
             Dim objModeloVendaImpostoInfo As New ModeloVendaImpostoInfo()
 
-            ' The fields are copied unless the view is both BOF and EOF, as happens when it is
-            ' empty. In that case the returned Info keeps its default values.
-            If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+            ' The fields are copied only when there is a current row, that is, when the view
+            ' is at neither BOF nor EOF. Otherwise the returned Info keeps its default values.
+            If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
                 objModeloVendaImpostoInfo.NumMven_mvi = Me.NumMven_mvi
                 objModeloVendaImpostoInfo.CodDescCon_mvi = Me.CodDescCon_mvi

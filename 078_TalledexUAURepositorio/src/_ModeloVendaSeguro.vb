@@ -1424,9 +1424,9 @@ Public MustInherit Class _ModeloVendaSeguro
 	Public Function GetInfoData() As ModeloVendaSeguroInfo
 		Dim objModeloVendaSeguroInfo As  ModeloVendaSeguroInfo = new ModeloVendaSeguroInfo
 		
-		' The field copy is skipped only when EOF and BOF are both true, meaning no rows. In that
-		' case a new object with default values is returned, never Nothing.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' The field copy is skipped when EOF or BOF is true, meaning no current row. In that case
+		' a new object with default values is returned, never Nothing.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objModeloVendaSeguroInfo.Num_mvseg  = Me.Num_mvseg
 			objModeloVendaSeguroInfo.Tipo_mvseg  = Me.Tipo_mvseg
 			objModeloVendaSeguroInfo.PorTaxa_mvseg  = Me.PorTaxa_mvseg

@@ -897,9 +897,9 @@ End Sub
     End Sub
     Public Function GetInfoData() As MoedaCorrInfo
         Dim objMoedaCorrInfo As New MoedaCorrInfo()
-        ' This is false only when the view is at both BOF and EOF, as with no rows. In that
-        ' case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the view is at BOF or EOF, that is, when there is no current
+        ' row. In that case the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objMoedaCorrInfo.Data_mc = Me.Data_mc
             objMoedaCorrInfo.Moeda_mc = Me.Moeda_mc
             objMoedaCorrInfo.Fator_mc = Me.Fator_mc

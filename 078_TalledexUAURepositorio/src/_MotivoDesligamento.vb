@@ -1283,9 +1283,9 @@ End Class
 
 	Public Function GetInfoData() As MotivoDesligamentoInfo
 		Dim objMotivoDesligamentoInfo As MotivoDesligamentoInfo = New MotivoDesligamentoInfo
-		' The condition is false only when the view is at both BOF and EOF, which is the case for
-		' an empty set. In that case the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The condition is false when the view is at BOF or EOF, that is, when there is no
+		' current row. In that case the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				objMotivoDesligamentoInfo.Codigo_MotDes = Me.Codigo_MotDes
 				objMotivoDesligamentoInfo.DescMotivo_MotDes = Me.DescMotivo_MotDes
 				objMotivoDesligamentoInfo.Descricao_MotDes = Me.Descricao_MotDes

@@ -1684,9 +1684,9 @@ Public MustInherit Class _MotivoLic
 
         Dim objMotivoLicInfo As New MotivoLicInfo()
 
-        ' The view is skipped only when it is both EOF and BOF, which is the case with no rows. In
+        ' The view is skipped when it is at EOF or BOF, that is, when there is no current row. In
         ' that case the returned info object keeps its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objMotivoLicInfo.Num_MotL = Me.Num_MotL
             objMotivoLicInfo.Descricao_MotL = Me.Descricao_MotL
             objMotivoLicInfo.DecTerc_MotL = Me.DecTerc_MotL

@@ -2755,14 +2755,14 @@ Public MustInherit Class _MovFunc
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new MovFuncInfo. An empty set, where BOF and EOF are both
-	''' True, yields a MovFuncInfo with nothing assigned.
+	''' Copies the current row into a new MovFuncInfo. With no current row, where BOF or EOF is
+	''' True, it yields a MovFuncInfo with nothing assigned.
 	''' </summary>
 	Public Function GetInfoData() As MovFuncInfo
 
 		Dim objMovFuncInfo As MovFuncInfo = New MovFuncInfo()
 
-		If Me.DefaultView.EOF = False Or Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False And Me.DefaultView.BOF = False Then
 
 			objMovFuncInfo.NumCapRH_MovF = Me.NumCapRH_MovF
 			objMovFuncInfo.Num_MovF = Me.Num_MovF

@@ -1005,9 +1005,9 @@ Public MustInherit Class _MovFuncLic
 
     Public Function GetInfoData() As MovFuncLicInfo
         Dim info As MovFuncLicInfo = New MovFuncLicInfo
-        ' A view that is both BOF and EOF is empty. In that case the object comes back with its
+        ' A view at BOF or EOF has no current row. In that case the object comes back with its
         ' default field values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             info.NumCapRH_Mfl = Me.NumCapRH_Mfl
             info.NumMovF_Mfl = Me.NumMovF_Mfl
             info.NumLF_Mfl = Me.NumLF_Mfl

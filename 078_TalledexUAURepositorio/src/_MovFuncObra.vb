@@ -758,7 +758,7 @@ Public MustInherit Class _MovFuncObra
         Dim objMovFuncObraInfo As New MovFuncObraInfo
 
         'Se o recorset está preenchido, cria uma nova Info e preenche com os dados
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objMovFuncObraInfo.Empresa_MovFObra = Me.Empresa_MovFObra
 

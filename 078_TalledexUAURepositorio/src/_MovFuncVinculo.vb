@@ -1844,12 +1844,12 @@ Public MustInherit Class _MovFuncVinculo
 	End Sub
 
 		''' <summary>
-		''' Copies the current row into a new info. The copy is skipped only when EOF and BOF are
-		''' both true, which means no row is loaded. In that case the returned info holds defaults.
+		''' Copies the current row into a new info. The copy is skipped when EOF or BOF is true,
+		''' which means no row is current. In that case the returned info holds defaults.
 		''' </summary>
 		Public Function GetInfoData() as MovFuncVinculoInfo
 		Dim objMovFuncVinculoInfo As New MovFuncVinculoInfo()
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then	
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then	
 				
 				objMovFuncVinculoInfo.NumCapRH_MovFVinc = NumCapRH_MovFVinc				
 				objMovFuncVinculoInfo.CodPes_MovFVinc = CodPes_MovFVinc				

@@ -628,9 +628,9 @@ Public MustInherit Class _MovimentacaoFunc
     Public Function GetInfoData() As MovimentacaoFuncInfo
         Dim objMovimentacaoFuncInfo As New MovimentacaoFuncInfo
 
-        ' Fields are read unless the view is at both BOF and EOF, which in ADO means there are
-        ' no rows. In that case the returned info keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the returned info keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objMovimentacaoFuncInfo.Codigo_Mov = Me.Codigo_Mov
             objMovimentacaoFuncInfo.Descricao_Mov = Me.Descricao_Mov
         End If

@@ -1760,9 +1760,9 @@ Public MustInherit Class [_Nacao]
 	Public Function GetInfoData() As NacaoInfo
 		Dim objNacaoInfo As New NacaoInfo
 		
-		' The info object is returned with no fields set only when the rows are empty, that
-		' is, when BOF and EOF are both true.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The info object is returned with no fields set when there is no current row, that
+		' is, when BOF or EOF is true.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objNacaoInfo.Codigo_Nacao = Me.Codigo_Nacao
 		
 			objNacaoInfo.Descr_Nacao = Me.Descr_Nacao

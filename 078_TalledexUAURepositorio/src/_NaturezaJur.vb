@@ -1130,9 +1130,9 @@ Public MustInherit Class _NaturezaJur
     Public Function GetInfoData() As NaturezaJurInfo
         Dim objNaturezaJurInfo As New NaturezaJurInfo
 
-        ' This is false only when the view is at both BOF and EOF. In that case an empty info
-        ' object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the view is at BOF or EOF, that is, when there is no current
+        ' row. In that case an empty info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objNaturezaJurInfo.Codigo_njr = Me.Codigo_njr
             objNaturezaJurInfo.Descricao_njr = Me.Descricao_njr
             objNaturezaJurInfo.DataCad_njr = Me.DataCad_njr

@@ -1112,12 +1112,12 @@ Inherits SqlClientEntity
 
     End Sub
     ''' <summary>
-    ''' An info with default values is returned when the recordset is empty, that is, when both BOF
-    ''' and EOF are true.
+    ''' An info with default values is returned when there is no current row, that is, when BOF or
+    ''' EOF is true.
     ''' </summary>
     Public Function GetInfoData() As NaturezaOperacaoInfo
         Dim InfoDataMySelf As New NaturezaOperacaoInfo
-        If Not (CType(Me.DefaultView, Recordset).EOF) OrElse Not (CType(Me.DefaultView, Recordset).BOF) Then
+        If Not (CType(Me.DefaultView, Recordset).EOF) AndAlso Not (CType(Me.DefaultView, Recordset).BOF) Then
             InfoDataMySelf.Codigo_nop = Me.Codigo_nop
             InfoDataMySelf.Descr_nop = Me.Descr_nop
             InfoDataMySelf.AtInat_nop = Me.AtInat_nop

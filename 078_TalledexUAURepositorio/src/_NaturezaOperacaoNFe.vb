@@ -1053,9 +1053,9 @@ Public MustInherit Class _NaturezaOperacaoNFe
 
         Dim objNatureza As New NaturezaOperacaoNFeInfo()
        
-        ' An ADO recordset is empty when EOF and BOF are both true. In that case the returned info
-        ' keeps all its default values.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' An ADO recordset has no current row when EOF or BOF is true. In that case the returned
+        ' info keeps all its default values.
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
            
             objNatureza.Num_nonfe = Num_nonfe
             objNatureza.Descr_nonfe = Descr_nonfe

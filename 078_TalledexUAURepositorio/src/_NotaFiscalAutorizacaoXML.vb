@@ -997,9 +997,9 @@ Public MustInherit Class _NotaFiscalAutorizacaoXML
 	Public Function GetInfoData() As NotaFiscalAutorizacaoXMLInfo
 
 		Dim objNotaFiscalAutorizacaoXMLInfo As New NotaFiscalAutorizacaoXMLInfo
-		' A set with no rows, where BOF and EOF are both true, returns an info holding only
+		' With no current row, where BOF or EOF is true, it returns an info holding only
 		' default values.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objNotaFiscalAutorizacaoXMLInfo.Num_nfax = Num_nfax
 			objNotaFiscalAutorizacaoXMLInfo.EmpresaNF_nfax = EmpresaNF_nfax
 			objNotaFiscalAutorizacaoXMLInfo.NumNF_nfax = NumNF_nfax

@@ -3130,9 +3130,9 @@ Public MustInherit Class _NotaFiscalElet
 	Public Function GetInfoData() As NotaFiscalEletInfo
 
 		Dim varNotaFiscalEletInfo As NotaFiscalEletInfo = New NotaFiscalEletInfo()
-		' The test is false only when the cursor is at both BOF and EOF, which is the empty
-		' recordset. In that case a blank info is returned.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The test is false when the cursor is at BOF or EOF, that is, when there is no
+		' current row. In that case a blank info is returned.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			varNotaFiscalEletInfo.Empresa_nfe = Me.Empresa_nfe
 			varNotaFiscalEletInfo.NumNf_nfe = Me.NumNf_nfe
 			varNotaFiscalEletInfo.ChaveNFe_nfe = Me.ChaveNFe_nfe

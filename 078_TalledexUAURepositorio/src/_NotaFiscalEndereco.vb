@@ -1699,9 +1699,9 @@ Public MustInherit Class _NotaFiscalEndereco
 
         Dim objNotaFiscalEnderecoInfo As New NotaFiscalEnderecoInfo()
 
-        ' EOF and BOF together mean the view has no rows. In that case the returned Info
+        ' EOF or BOF means the view has no current row. In that case the returned Info
         ' carries no values from the entity.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             objNotaFiscalEnderecoInfo.Empresa_NfEnd = Me.Empresa_NfEnd
             objNotaFiscalEnderecoInfo.NumNf_NfEnd = Me.NumNf_NfEnd
             objNotaFiscalEnderecoInfo.Tipo_NfEnd = Me.Tipo_NfEnd

@@ -904,14 +904,14 @@ Private _aggregateClause As AggregateClause = Nothing
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. The test fails only when EOF and BOF are both true,
-    ''' that is on an empty recordset, and then the Info comes back with no columns set. Columns
+    ''' Copies the current row into a new Info. The test fails when EOF or BOF is true, that is,
+    ''' when there is no current row, and then the Info comes back with no columns set. Columns
     ''' that are NULL in the row are left unset on the returned Info.
     ''' </summary>
     Public Function GetInfoData() As NotaFiscalEntEletInfo
         Dim objInfo As NotaFiscalEntEletInfo = New NotaFiscalEntEletInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Empresa_nfee = Me.Empresa_nfee
             objInfo.NumNfe_nfee = Me.NumNfe_nfee
             If Me.IsColumnNull("ObsCancelamentoNFe_nfee") Then

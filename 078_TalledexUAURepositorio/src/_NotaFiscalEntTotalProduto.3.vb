@@ -388,9 +388,9 @@ Partial Public MustInherit Class _NotaFiscalEntTotalProduto
     Public Function GetInfoData() As NotaFiscalEntTotalProdutoInfo
         Dim objNotaFiscalEntTotalProdutoInfo As New NotaFiscalEntTotalProdutoInfo
 
-        ' BOF and EOF are both true only on an empty view. In that case nothing is copied, and the
+        ' BOF or EOF is true when there is no current row. In that case nothing is copied, and the
         ' caller gets a new info object that holds only its defaults.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
             objNotaFiscalEntTotalProdutoInfo.Empresa_nfetp = Empresa_nfetp
             objNotaFiscalEntTotalProdutoInfo.NumNfe_nfetp = NumNfe_nfetp
             objNotaFiscalEntTotalProdutoInfo.ValTotProd_nfetp = ValTotProd_nfetp

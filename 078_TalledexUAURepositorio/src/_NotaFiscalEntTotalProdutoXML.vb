@@ -919,12 +919,12 @@ Public MustInherit Class _NotaFiscalEntTotalProdutoXML
 
 
    	''' <summary>
-   	''' On an empty recordset, where both BOF and EOF are true, this returns an info object with
-   	''' only its default values.
+   	''' With no current row, where BOF or EOF is true, this returns an info object with only its
+   	''' default values.
    	''' </summary>
    	Public Function GetInfoData() As NotaFiscalEntTotalProdutoXMLInfo
         Dim objNotaFiscalEntTotalProdutoXMLInfoInfo As New NotaFiscalEntTotalProdutoXMLInfo
-        If Not ((Me.DefaultView.EOF) AndAlso (Me.DefaultView.BOF)) Then
+        If Not ((Me.DefaultView.EOF) OrElse (Me.DefaultView.BOF)) Then
 
             objNotaFiscalEntTotalProdutoXMLInfoInfo.Identificador_nfetp = Me.Identificador_nfetp
             objNotaFiscalEntTotalProdutoXMLInfoInfo.IdentificadorNFe_nfetp = Me.IdentificadorNFe_nfetp

@@ -15,10 +15,10 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
         ' UAUADODB.RecordsetClass, so this method needs the entity to be backed by that recordset
         ' type.
         Dim rs As UAUADODB.RecordsetClass = DirectCast(DefaultView, UAUADODB.RecordsetClass)
-        ' The copy is skipped only when the recordset is empty, which ADO reports by setting both
-        ' BOF and EOF to True. Even then a new object is returned, with every field at the value
-        ' it had when it was created.
-        If Not (rs.EOF AndAlso rs.BOF) Then
+        ' The copy is skipped when there is no current row, which ADO reports by setting BOF or
+        ' EOF to True. Even then a new object is returned, with every field at the value it had
+        ' when it was created.
+        If Not (rs.EOF OrElse rs.BOF) Then
             ' The two key fields are copied with no null check, so every row read here must carry
             ' Empresa_nfets and NumNfe_nfets.
             dataInfo.Empresa_nfets = Empresa_nfets
@@ -215,7 +215,7 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
                 dataInfo.CodImpostoIBSMun_nfets = CodImpostoIBSMun_nfets
             End If
         End If
-        ' This result is never Nothing, even for an empty recordset, so a non-Nothing return does
+        ' This result is never Nothing, even with no current row, so a non-Nothing return does
         ' not show that a row was read.
         Return dataInfo
     End Function

@@ -1512,9 +1512,10 @@ cmd.Parameters(Parameters.Identificador_nfets.Name).Direction = gblt_UAUADODB.Pa
     ''' </summary>
     Public Function GetInfoData() As NotaFiscalEntTotalServicoXMLInfo
         Dim objNotaFiscalEntTotalServicoXMLInfo as New NotaFiscalEntTotalServicoXMLInfo()
-        ' Values are copied unless the view is at BOF and EOF together, as happens with no
-        ' loaded rows. In that case the returned object carries only its default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.Bof) Then
+        ' Values are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the returned object carries only its default
+        ' values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.Bof) Then
         
             objNotaFiscalEntTotalServicoXMLInfo.Identificador_nfets = Me.Identificador_nfets
             objNotaFiscalEntTotalServicoXMLInfo.IdentificadorNFe_nfets = Me.IdentificadorNFe_nfets

@@ -449,15 +449,15 @@ Public MustInherit Class _NotaFiscalEnvio
 	End Sub
 
 	''' <summary>
-	''' Returns an Info with default key values when the view is empty, that is, when both BOF and
-	''' EOF are true.
+	''' Returns an Info with default key values when there is no current row, that is, when BOF or
+	''' EOF is true.
 	''' </summary>
 	Public Function GetInfoData() As NotaFiscalEnvioInfo
 		Dim objInfo As NotaFiscalEnvioInfo = New NotaFiscalEnvioInfo()
 
-		' The condition is false only when both EOF and BOF are set. It does not check that the
-		' cursor sits on a row.
-		If  (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The condition is false when EOF or BOF is set. So the block runs only when the cursor
+		' sits on a row.
+		If  (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objInfo.Empresa_nfev = Empresa_nfev
 			objInfo.NumNf_nfev = NumNf_nfev
 			objInfo.NumNflt_nfev = NumNflt_nfev

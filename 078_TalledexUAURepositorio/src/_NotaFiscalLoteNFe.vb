@@ -1379,9 +1379,9 @@ Public MustInherit Class _NotaFiscalLoteNFe
 		
 			Dim dataInfo As New NotaFiscalLoteNFeInfo()
 			
-			' The values are read unless the view is both at BOF and at EOF. For an empty set the
+			' The values are read only when the view is at neither BOF nor EOF. Otherwise the
 			' returned object keeps only its default values.
-			If Not (Me.DefaultView.Eof) OrElse Not (Me.DefaultView.Bof ) Then
+			If Not (Me.DefaultView.Eof) AndAlso Not (Me.DefaultView.Bof ) Then
 				dataInfo.Num_nfle = Me.Num_nfle		
 				dataInfo.NumLote_nfle = Me.NumLote_nfle		
 				dataInfo.DataEnvio_nfle = Me.DataEnvio_nfle		

@@ -148,8 +148,8 @@ Partial Public MustInherit Class _NotaFiscalLoteRPSNfse
 
         Dim objNotaFiscalLoteRPSNfseInfo As New NotaFiscalLoteRPSNfseInfo
 
-		' When the recordset is empty (both BOF and EOF), the info object is returned unfilled.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' When there is no current row (BOF or EOF), the info object is returned unfilled.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 			objNotaFiscalLoteRPSNfseInfo.Num_nflt = Me.Num_nflt
 

@@ -1064,12 +1064,12 @@ End Sub
     End Sub
 
     ''' <summary>
-    ''' If the view is empty (BOF and EOF both true), a blank info object is returned. Otherwise
+    ''' If there is no current row (BOF or EOF true), a blank info object is returned. Otherwise
     ''' the current row is copied, and null columns are left unset in the result.
     ''' </summary>
     Public Function GetInfoData() As NotaFiscalLoteRPSRetInfo
         Dim objInfo As New NotaFiscalLoteRPSRetInfo()
-        If DefaultView.EOF = True And DefaultView.BOF = True Then
+        If DefaultView.EOF = True Or DefaultView.BOF = True Then
         Else
             objInfo.NumNflt_nflr = NumNflt_nflr
             If MyBase.IsColumnNull(ColumnNames.NumProtocoloRec_nflr) Then

@@ -506,9 +506,9 @@ Public MustInherit Class _NotaFiscalReferenciada
 
 	Public Function GetInfoData() As NotaFiscalReferenciadaInfo
 		Dim Info As New NotaFiscalReferenciadaInfo()
-		' EOF and BOF together mean no rows are loaded; in that case the returned object keeps
+		' EOF or BOF means there is no current row; in that case the returned object keeps
 		' default values rather than raising an error.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then 
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then 
 			Info.EmpresaNF_nfr = Me.EmpresaNF_nfr
 			Info.NumNF_nfr = Me.NumNF_nfr
 			Info.Num_nfr = Me.Num_nfr

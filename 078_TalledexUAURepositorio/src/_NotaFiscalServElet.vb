@@ -2529,9 +2529,9 @@ End Sub
 Public Function GetInfoData() As NotaFiscalServEletInfo
 Dim objNotaFiscalServEletInfo As NotaFiscalServEletInfo = New NotaFiscalServEletInfo()
 
-' Values are copied unless the recordset is at EOF and BOF together, which is the
-' empty case. An empty set returns an info with nothing assigned.
-If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+' Values are copied only when there is a current row, that is, when the recordset
+' is at neither EOF nor BOF. Otherwise an info with nothing assigned is returned.
+If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 objNotaFiscalServEletInfo.Empresa_nfse = Me.Empresa_nfse
 objNotaFiscalServEletInfo.NumNf_nfse = Me.NumNf_nfse
 ' A null column is left unassigned in the returned info; only non-null values are

@@ -326,10 +326,10 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
         Dim objNotaFiscalTotalProduto As New NotaFiscalTotalProdutoInfo()
 
 
-        ' The copy is skipped only when BOF and EOF are both true, which is the state of an empty
-        ' set. The caller then gets an info object holding default values, which cannot be told
-        ' apart by its fields from a blank row.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when BOF or EOF is true, that is, when there is no current row. The
+        ' caller then gets an info object holding default values, which cannot be told apart by
+        ' its fields from a blank row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objNotaFiscalTotalProduto.Empresa_nftp = Empresa_nftp
             objNotaFiscalTotalProduto.NumNf_nftp = NumNf_nftp

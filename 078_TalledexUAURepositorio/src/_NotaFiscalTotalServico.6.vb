@@ -14,10 +14,10 @@ Inherits SqlClientEntity
 Public Function GetInfoData() As NotaFiscalTotalServicoInfo
 Dim __notaFiscalTotalServicoInfo As New NotaFiscalTotalServicoInfo()
 
-' ADO sets both BOF and EOF only when the recordset has no rows. That is the one case
-' this test rejects. The info object then keeps whatever values its constructor gave
-' it, and no column is read.
-If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+' ADO sets BOF or EOF when there is no current row. That is the case this test
+' rejects. The info object then keeps whatever values its constructor gave it, and no
+' column is read.
+If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 ' The key columns, Empresa and NumNf, are copied first. Their parameters below are
 ' SmallInt and Int, so the company code must fit -32768 to 32767.
 __notaFiscalTotalServicoInfo.Empresa_nfts = Me.Empresa_nfts

@@ -330,17 +330,18 @@ Partial Public MustInherit Class _NotasFiscais
     End Sub
 
 	''' <summary>
-	''' Copies the current row of the default view into a new transfer object. An empty view still
-	''' returns an object, holding whatever values a new NotasFiscaisInfo starts with, never
-	''' Nothing.
+	''' Copies the current row of the default view into a new transfer object. With no current row
+	''' it still returns an object, holding whatever values a new NotasFiscaisInfo starts with,
+	''' never Nothing.
 	''' </summary>
 	Public Function GetInfoData() As NotasFiscaisInfo
 
 		Dim _NotasFiscaisInfo As New NotasFiscaisInfo
 
 		With _NotasFiscaisInfo
-			' The copy is skipped only when the view is both at BOF and at EOF at the same time.
-			If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+			' The copy is skipped when the view is at BOF or at EOF, that is, when there is no
+			' current row.
+			If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 				.Empresa_nf = Empresa_nf
 				.Serie_nf = Serie_nf
 				.Tipo_nf = Tipo_nf

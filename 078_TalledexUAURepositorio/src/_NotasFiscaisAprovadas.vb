@@ -1083,9 +1083,9 @@ End Class
     Public Function GetInfoData() As NotasFiscaisAprovadasInfo
 
         Dim objNotasFiscaisAprovadasInfo As New NotasFiscaisAprovadasInfo()
-        ' Values are copied unless the view is at both BOF and EOF. An empty recordset therefore
-        ' yields an info object holding default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Values are copied only when the view is at neither BOF nor EOF. With no current row
+        ' the result is therefore an info object holding default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			
 				objNotasFiscaisAprovadasInfo.Num_nfa = Num_nfa
 				objNotasFiscaisAprovadasInfo.Empresa_nfa = Empresa_nfa

@@ -13,12 +13,13 @@ Partial Public MustInherit Class _NotasFiscaisEnt
     ''' cursor, so the caller must position it on the wanted row before calling.
     ''' </summary>
     Public Function GetInfoData() As NotasFiscaisEntInfo
-        ' The object is created before the row check. An empty recordset therefore still yields an
-        ' object rather than Nothing, with every field left as a new NotasFiscaisEntInfo sets it.
+        ' The object is created before the row check. With no current row it therefore still
+        ' yields an object rather than Nothing, with every field left as a new NotasFiscaisEntInfo
+        ' sets it.
         Dim entityInfo As NotasFiscaisEntInfo = New NotasFiscaisEntInfo()
-        ' The copy is skipped only when EOF and BOF are both True, which is how ADO reports a
-        ' recordset with no rows.
-        If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' The copy is skipped when EOF or BOF is True, which is how ADO reports that there is
+        ' no current row.
+        If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             ' Empresa_nfe, Serie_nfe, CodPes_nfe and Especie_nfe are read with no null check, so
             ' the code relies on these columns always holding a value in the current row.
             entityInfo.Empresa_nfe = Me.Empresa_nfe
@@ -285,7 +286,7 @@ Partial Public MustInherit Class _NotasFiscaisEnt
         End If
 
         ' The object is returned whether or not a row was copied. From this value alone, a caller
-        ' cannot tell an empty recordset from a row whose values match the initial ones.
+        ' cannot tell a missing row from a row whose values match the initial ones.
         Return entityInfo
     End Function
 

@@ -985,9 +985,10 @@ End If
 
         Dim info As NotasFiscaisEntArquivosXMLInfo = New NotasFiscaisEntArquivosXMLInfo
 
-        ' Fields are copied unless the recordset is both at EOF and BOF, which is the empty
-        ' case. On an empty recordset the returned info holds default values, never Nothing.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' Fields are copied only when there is a current row, that is, when the recordset is
+        ' at neither EOF nor BOF. With no current row the returned info holds default
+        ' values, never Nothing.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
 
                 info.Identificador_nfe = Me.Identificador_nfe

@@ -1935,9 +1935,9 @@ Public MustInherit Class _NotasFiscaisEntEndereco
 
         Dim objInfo As NotasFiscaisEntEnderecoInfo = New NotasFiscaisEntEnderecoInfo()
 
-        ' EOF and BOF together mean there are no rows; in that case an Info object with
+        ' EOF or BOF means there is no current row; in that case an Info object with
         ' nothing assigned is returned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objInfo.Empresa_nfee = Empresa_nfee
             objInfo.NumNfe_nfee = NumNfe_nfee

@@ -1243,11 +1243,11 @@ Public MustInherit Class _NotasFiscaisEntObsLanc
 
 		Dim objNotasFiscaisEntObsLancInfo As NotasFiscaisEntObsLancInfo = New NotasFiscaisEntObsLancInfo()
 
-		' Data is copied unless the view is at both EOF and BOF, which only happens when no rows
-		' are loaded. In that case an empty info is returned.
+		' Data is copied only when there is a current row, that is, when the view is at neither
+		' EOF nor BOF. Otherwise an empty info is returned.
 		If _
 		Not Me.DefaultView.EOF _
-		OrElse _
+		AndAlso _
 		Not Me.DefaultView.BOF Then
 			objNotasFiscaisEntObsLancInfo.Empresa_nfeol = Me.Empresa_nfeol
 			objNotasFiscaisEntObsLancInfo.NumNfe_nfeol = Me.NumNfe_nfeol

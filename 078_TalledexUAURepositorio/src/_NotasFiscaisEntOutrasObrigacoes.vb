@@ -1795,10 +1795,10 @@ Public MustInherit Class _NotasFiscaisEntOutrasObrigacoes
     ''' </summary>
     Public Function GetInfoData() As NotasFiscaisEntOutrasObrigacoesInfo
         Dim objNotasFiscaisEntOutrasObrigacoesInfo = New NotasFiscaisEntOutrasObrigacoesInfo
-        ' The test is false only when the view is at BOF and EOF together, which in ADO means an
-        ' empty recordset. In that case the returned Info carries only its own defaults; in every
-        ' other state the current row's values are copied.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The test is false when the view is at BOF or EOF, which in ADO means there is no
+        ' current row. In that case the returned Info carries only its own defaults; when there
+        ' is a current row its values are copied.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objNotasFiscaisEntOutrasObrigacoesInfo.Empresa_nfeob = Me.Empresa_nfeob
             objNotasFiscaisEntOutrasObrigacoesInfo.NumNfe_nfeob = Me.NumNfe_nfeob

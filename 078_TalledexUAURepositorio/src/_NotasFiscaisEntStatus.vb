@@ -1152,9 +1152,9 @@ Public MustInherit Class _NotasFiscaisEntStatus
     Public Function GetInfoData() As NotasFiscaisEntStatusInfo
         Dim objNotasFiscaisEntStatusInfo As New NotasFiscaisEntStatusInfo
 
-        ' The fields are copied unless the view is at both BOF and EOF, which happens on an
-        ' empty set. In that case an info object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied only when there is a current row, that is, when the view is
+        ' at neither BOF nor EOF. Otherwise an info object with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objNotasFiscaisEntStatusInfo.Num_nfes = Num_nfes
             objNotasFiscaisEntStatusInfo.Empresa_nfes = Empresa_nfes
             objNotasFiscaisEntStatusInfo.NumNfe_nfes = NumNfe_nfes

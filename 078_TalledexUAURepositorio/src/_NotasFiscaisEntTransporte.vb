@@ -1872,12 +1872,12 @@ End Sub
 ''' <returns><see cref="NotasFiscaisEntTransporteInfo"/> preenchido</returns>
     Public Function GetInfoData() As NotasFiscaisEntTransporteInfo
 
-        ' Copies the current row into a new Info object. The copy is skipped only when the
-        ' view is at both EOF and BOF, as it is when empty; the object is then returned
+        ' Copies the current row into a new Info object. The copy is skipped when the view
+        ' is at EOF or BOF, so that there is no current row; the object is then returned
         ' without any assignments.
         Dim objInfo As NotasFiscaisEntTransporteInfo = New NotasFiscaisEntTransporteInfo()
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
         objInfo.Empresa_nfet = Me.Empresa_nfet
 

@@ -2177,9 +2177,9 @@ End Class
 	Public Function GetInfoData() As NotasFiscaisEntXMLInfo
 		Dim objNotasFiscaisEntXMLInfo As NotasFiscaisEntXMLInfo
 		objNotasFiscaisEntXMLInfo = New NotasFiscaisEntXMLInfo()
-		' This condition fails only when the view is at both BOF and EOF, which ADO reports
-		' for an empty recordset. In that case the object is returned with default values.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then 		
+		' This condition fails when the view is at BOF or EOF, which ADO reports when there
+		' is no current row. In that case the object is returned with default values.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then 		
 			
 			objNotasFiscaisEntXMLInfo.Identificador_nfe = Me.Identificador_nfe
 			objNotasFiscaisEntXMLInfo.ChaveNFe_nfe = Me.ChaveNFe_nfe

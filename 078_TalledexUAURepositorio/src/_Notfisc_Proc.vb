@@ -907,9 +907,9 @@ Inherits Talledex.UAU.DAL.DynamicQuery.ListJoinsParameter
 
 	Public Function GetInfoData() As Notfisc_ProcInfo
 		Dim objNotfisc_ProcInfo As Notfisc_ProcInfo = New Notfisc_ProcInfo()
-		' The object is filled unless the set is both at BOF and at EOF, which is the empty
-		' case. For an empty set the object is returned unfilled.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The object is filled only when the set is at neither BOF nor EOF, that is, when
+		' there is a current row. Otherwise the object is returned unfilled.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objNotfisc_ProcInfo.Empresa_proc = Me.Empresa_proc
 			objNotfisc_ProcInfo.Num_Proc = Me.Num_Proc
 			objNotfisc_ProcInfo.NumParc_Proc = Me.NumParc_Proc

@@ -1305,9 +1305,10 @@ End Function
 
        Public Function GetInfoData() As NovidadeVersaoValtevoInfo
            Dim objInfo As New NovidadeVersaoValtevoInfo
-           ' The fields are filled unless the view is at EOF and BOF together, as with an empty
-           ' set. Only in that case is an info object returned with nothing assigned.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' The fields are filled only when there is a current row, that is, when the view is
+           ' at neither EOF nor BOF. Otherwise an info object is returned with nothing
+           ' assigned.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                objInfo.NumTarefa_nva = NumTarefa_nva
                objInfo.DataNovidade_nva = DataNovidade_nva
                objInfo.DescricaoNovidade_nva = DescricaoNovidade_nva

@@ -978,9 +978,9 @@ Public MustInherit Class _NovidadeVersaoValtevoUsuario
     Public Function GetInfoData() As NovidadeVersaoValtevoUsuarioInfo
         Dim info As NovidadeVersaoValtevoUsuarioInfo
         info = New NovidadeVersaoValtevoUsuarioInfo
-        ' The fields are copied unless the view is at both BOF and EOF, which in ADO means there
-        ' are no rows. In that case an Info with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise an Info with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             info.NumTarefa_nvau = NumTarefa_nvau
             info.UsrCad_nvau = UsrCad_nvau
             info.DataCad_nvau = DataCad_nvau

@@ -1390,16 +1390,14 @@ End Sub 'Fim de ValidaDadosNotNull
 
 #Region "GetInfoData"
 	''' <summary>
-	''' Copies the current row into a new info object. An empty row set (Eof and Bof both true)
+	''' Copies the current row into a new info object. With no current row (Eof or Bof true) it
 	''' returns a blank object.
 	''' </summary>
 	Public Overloads Function GetInfoData() As NovidadesVersaoInfo
 		Dim objInfo As NovidadesVersaoInfo = New NovidadesVersaoInfo
 
-		If MyBase.DefaultView.Eof Then
-			If MyBase.DefaultView.Bof Then
-				Return objInfo
-			End If
+		If MyBase.DefaultView.Eof OrElse MyBase.DefaultView.Bof Then
+			Return objInfo
 		End If
 
 		objInfo.Modulo_NvV = Me.Modulo_NvV

@@ -569,9 +569,9 @@ Public MustInherit Class _NovidadesVersaoUsuario
     ''' </summary>
     Public Function GetInfoData() As NovidadesVersaoUsuarioInfo
         Dim objNovidadesVersaoUsuarioInfo As New NovidadesVersaoUsuarioInfo
-        ' Fields are read only when the recordset is not empty, that is, when BOF and EOF are not
-        ' both true. With no rows, the returned object keeps the defaults from its constructor.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' Fields are read only when there is a current row, that is, when neither BOF nor EOF is
+        ' true. With no current row, the returned object keeps the defaults from its constructor.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objNovidadesVersaoUsuarioInfo.Modulo_nvu = Me.Modulo_nvu
             objNovidadesVersaoUsuarioInfo.Versao_nvu = Me.Versao_nvu
             objNovidadesVersaoUsuarioInfo.NumTarefa_nvu = Me.NumTarefa_nvu

@@ -393,9 +393,9 @@ Public MustInherit Class _NumControl
 	Public Function GetInfoData() As NumControlInfo
 		Dim objNumControlInfo As New NumControlInfo
 		
-		' Fields are read unless the view is at both EOF and BOF. When the view has no rows, an
-		' empty NumControlInfo is returned.
-		If Me.DefaultView.EOF = False  OrElse Me.DefaultView.BOF = False Then
+		' Fields are read only when the view is at neither EOF nor BOF. When the view has no
+		' current row, an empty NumControlInfo is returned.
+		If Me.DefaultView.EOF = False  AndAlso Me.DefaultView.BOF = False Then
 			
 			objNumControlInfo.Chave_Nc =  Me.Chave_Nc
 			

@@ -548,9 +548,9 @@ Public MustInherit Class _ObrUsr
 #Region "Preenche Info"
     Public Function GetInfoData() As ObrUsrInfo
         Dim info As New ObrUsrInfo
-        ' EOF and BOF together mean the recordset is empty; in that case a blank ObrUsrInfo is
+        ' EOF or BOF means there is no current row; in that case a blank ObrUsrInfo is
         ' returned.
-        If Not (CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF) Then
+        If Not (CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF) Then
             info.Usr_uo = Me.Usr_uo
             info.Obr_uo = Me.Obr_uo
             info.Emp_uo = Me.Emp_uo

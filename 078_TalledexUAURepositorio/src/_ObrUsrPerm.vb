@@ -1368,9 +1368,9 @@ Public MustInherit Class _ObrUsrPerm
     Public Function GetInfoData() As ObrUsrPermInfo
         Dim objObrUsrPerm As ObrUsrPermInfo = New ObrUsrPermInfo()
 
-        ' The copy is skipped only when EOF and BOF are both set, which is the empty-recordset
-        ' case; ObrUsrPermInfo is then returned with nothing assigned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when EOF or BOF is set, that is, when there is no current row;
+        ' ObrUsrPermInfo is then returned with nothing assigned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             'JOGA INFO DO DATAPROVIDER PARA AREA DE TRANSICAO
             objObrUsrPerm.Obra_po = Me.Obra_po

@@ -1482,10 +1482,10 @@ Public MustInherit Class _ObraAprovacoes
     Public Function GetInfoData() As ObraAprovacoesInfo
         Dim objObraAprovacoesInfo as new ObraAprovacoesInfo()
 
-        ' Skipped only when BOF and EOF are both true, that is, when the view is empty; then
-        ' the returned object keeps its defaults.
-        If not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
-            ' The key columns are always copied when the view has rows.
+        ' Skipped when BOF or EOF is true, that is, when there is no current row; then the
+        ' returned object keeps its defaults.
+        If not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
+            ' The key columns are always copied when there is a current row.
             objObraAprovacoesInfo.Empresa_oa = Empresa_oa
             objObraAprovacoesInfo.Obra_oa = Obra_oa
             ' For a null column the info field is not assigned, and SetColumnNull acts on this

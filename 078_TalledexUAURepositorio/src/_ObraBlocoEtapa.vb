@@ -1821,9 +1821,9 @@ Public MustInherit Class _ObraBlocoEtapa
 
 		Dim objObraBlocoEtapaInfo As New ObraBlocoEtapaInfo
 
-		' The info is filled unless EOF and BOF are both true, which means the recordset is empty.
-		' In that case the returned info keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The info is filled only when neither EOF nor BOF is true, that is, when there is a
+		' current row. Otherwise the returned info keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objObraBlocoEtapaInfo.Empresa_obe = Me.Empresa_obe
 			objObraBlocoEtapaInfo.Obra_obe = Me.Obra_obe

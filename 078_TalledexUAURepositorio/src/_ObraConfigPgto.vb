@@ -584,9 +584,9 @@ Public MustInherit Class _ObraConfigPgto
 
         Dim objObraConfigPgtoInfo As New ObraConfigPgtoInfo
 
-        ' The condition is false only when EOF and BOF are both true, which is the case for an
-        ' empty recordset. In that case a blank info object is returned.
-        If Not Me.DefaultView.EOF OrElse (Not Me.DefaultView.BOF) Then
+        ' The condition is false when EOF or BOF is true, that is, when there is no current
+        ' row. In that case a blank info object is returned.
+        If Not Me.DefaultView.EOF AndAlso (Not Me.DefaultView.BOF) Then
 
             objObraConfigPgtoInfo.Empresa_ocp = Me.Empresa_ocp
             objObraConfigPgtoInfo.Obra_ocp = Me.Obra_ocp

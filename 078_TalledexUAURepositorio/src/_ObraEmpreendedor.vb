@@ -1675,9 +1675,9 @@ Public MustInherit Class _ObraEmpreendedor
 
     Public Function GetInfoData() As ObraEmpreendedorInfo
         Dim info As New ObraEmpreendedorInfo
-        ' The condition fails only when both BOF and EOF are set, that is, when the set has no
-        ' rows. In that case a new, unfilled info is returned rather than Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition fails when BOF or EOF is set, that is, when there is no current row.
+        ' In that case a new, unfilled info is returned rather than Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             info.Empresa_obe = Me.Empresa_obe
             info.Obra_obe = Me.Obra_obe
             info.CodPes_obe = Me.CodPes_obe

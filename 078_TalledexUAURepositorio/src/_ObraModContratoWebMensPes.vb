@@ -1442,10 +1442,10 @@ Public MustInherit Class _ObraModContratoWebMensPes
 
         Dim objInfo as New ObraModContratoWebMensPesInfo
 
-        ' This condition is false only when the view is at both EOF and BOF, which for an ADO
-        ' recordset means it has no rows. In that case a default Info object is returned with
+        ' This condition is false when the view is at EOF or BOF, which for an ADO recordset
+        ' means it has no current row. In that case a default Info object is returned with
         ' none of its fields copied.
-        If not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInfo.Empresa_ocmp = Empresa_ocmp                
 

@@ -1588,10 +1588,10 @@ Public MustInherit Class _ObraModContratoWebMensProd
     Public Function GetInfoData() As ObraModContratoWebMensProdInfo
 
         Dim objInfo As New ObraModContratoWebMensProdInfo
-        ' The fields are copied unless EOF and BOF are both true, which in ADO means the
-        ' recordset has no rows. In that case the returned object keeps its default values,
-        ' not Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied only when neither EOF nor BOF is true, that is, when there
+        ' is a current row. Otherwise the returned object keeps its default values, not
+        ' Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInfo.Empresa_ocmp = Me.Empresa_ocmp
             objInfo.Obra_ocmp = Me.Obra_ocmp

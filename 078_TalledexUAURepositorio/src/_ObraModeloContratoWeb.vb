@@ -1215,9 +1215,9 @@ End Property
 
    Public Function GetInfoData() As ObraModeloContratoWebInfo
        Dim objObraModeloContratoWebInfo As New ObraModeloContratoWebInfo
-       ' The fields are filled unless the view is at both BOF and EOF. When the view is empty,
-       ' the returned object keeps its default values.
-       If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+       ' The fields are filled only when the view is at neither BOF nor EOF. When the view has
+       ' no current row, the returned object keeps its default values.
+       If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
            objObraModeloContratoWebInfo.Empresa_omcw = Me.Empresa_omcw
            objObraModeloContratoWebInfo.Obra_omcw = Me.Obra_omcw
            objObraModeloContratoWebInfo.NumMcw_omcw = Me.NumMcw_omcw

@@ -482,9 +482,9 @@ Public MustInherit Class _ObraOrcamento
 
     Public Function GetInfoData() As ObraOrcamentoInfo
         Dim objInfo As New ObraOrcamentoInfo
-        ' Fields are copied unless the view is at both BOF and EOF, which is what an empty set
-        ' shows. In that case the info object is returned with default values.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the info object is returned with default values.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             objInfo.Num_obrOrc = Me.Num_obrOrc
             objInfo.Empresa_obrOrc = Me.Empresa_obrOrc

@@ -1226,9 +1226,9 @@ Public MustInherit Class _ObraParametroProposta
        Public Function GetInfoData() As ObraParametroPropostaInfo
            Dim info AS new ObraParametroPropostaInfo()
 
-           ' The fields are copied unless the view is at BOF and EOF at once, which ADO reports
-           ' for an empty recordset. In that case an info with default values is returned.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' The fields are copied only when there is a current row, that is, when the view is
+           ' at neither BOF nor EOF. Otherwise an info with default values is returned.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                    
                info.Empresa_opp = Empresa_opp                
                info.Obra_opp = Obra_opp                

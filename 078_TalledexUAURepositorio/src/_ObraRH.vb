@@ -2154,14 +2154,14 @@ Public MustInherit Class _ObraRH
 
 
 	''' <summary>
-	''' Copies the current row into a new info object. With an empty recordset, where BOF and EOF
-	''' are both true, it returns a new object with nothing set.
+	''' Copies the current row into a new info object. With no current row, where BOF or EOF is
+	''' true, it returns a new object with nothing set.
 	''' </summary>
 	Public Function GetInfoData() As ObraRHInfo	
 		Dim objObraRHInfo As ObraRHInfo = New ObraRHInfo()	
-		' The OrElse skips the copy only when EOF and BOF are both true, which happens only with
-		' no rows.
-		If((Me.DefaultView.EOF = false) OrElse (Me.DefaultView.BOF = false)) Then
+		' The AndAlso skips the copy when EOF or BOF is true, that is, when there is no current
+		' row.
+		If((Me.DefaultView.EOF = false) AndAlso (Me.DefaultView.BOF = false)) Then
 			objObraRHInfo.Empresa_Orh = Me.Empresa_Orh
 			objObraRHInfo.Obra_Orh = Me.Obra_Orh
 			objObraRHInfo.Tomador_Orh = Me.Tomador_Orh

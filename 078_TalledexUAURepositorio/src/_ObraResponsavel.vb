@@ -1073,9 +1073,9 @@ Public MustInherit Class _ObraResponsavel
     Public Function GetInfoData () As ObraResponsavelInfo
         Dim myInfo As New ObraResponsavelInfo
 
-        ' EOF and BOF both true means the set has no rows. In that case an empty info object
+        ' EOF or BOF true means there is no current row. In that case an empty info object
         ' is returned instead of reading fields.
-        If Not ( DefaultView.EOF AndAlso DefaultView.BOF ) Then
+        If Not ( DefaultView.EOF OrElse DefaultView.BOF ) Then
             myInfo.Empresa_oresp = Empresa_oresp
             myInfo.Obra_oresp = Obra_oresp
             myInfo.CodPes_oresp = CodPes_oresp

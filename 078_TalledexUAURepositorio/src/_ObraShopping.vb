@@ -986,9 +986,9 @@ End Sub
 
 Public Function GetInfoData() As ObraShoppingInfo
     Dim objGetInfoData as new ObraShoppingInfo()
-    ' Fields are copied unless both EOF and BOF are set, which is the case with no rows. Then
-    ' the returned info holds only its defaults.
-    If (DefaultView.EOF = False OrElse DefaultView.BOF = False) Then
+    ' Fields are copied only when neither EOF nor BOF is set, that is, when there is a
+    ' current row. Otherwise the returned info holds only its defaults.
+    If (DefaultView.EOF = False AndAlso DefaultView.BOF = False) Then
         
         objGetInfoData.Empresa_obrs = Me.Empresa_obrs 
         objGetInfoData.Obra_obrs = Me.Obra_obrs 

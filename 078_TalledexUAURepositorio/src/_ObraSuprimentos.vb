@@ -434,9 +434,9 @@ Public MustInherit Class _ObraSuprimentos
 
 	Public Function GetInfoData() As ObraSuprimentosInfo
 		Dim objInfo As New ObraSuprimentosInfo()
-		' Data is copied unless the cursor is both at EOF and at BOF, which is the empty
-		' recordset. In that case a blank info object is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Data is copied only when the cursor is at neither EOF nor BOF, that is, on a
+		' current row. Otherwise a blank info object is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			If MyBase.IsColumnNull(ColumnNames.ObsOCForn_obrSup) Then
 				MyBase.SetColumnNull(ColumnNames.ObsOCForn_obrSup)
 			Else

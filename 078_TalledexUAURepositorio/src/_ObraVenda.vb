@@ -1020,9 +1020,9 @@ Public MustInherit Class _ObraVenda
 
     Public Function GetInfoData() As ObraVendaInfo
         Dim dados As ObraVendaInfo = New ObraVendaInfo()
-        ' The test fails only when the view is at both EOF and BOF, that is, on an empty set. In
-        ' that case every field of the returned object is left at its default.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when the view is at EOF or BOF, that is, when there is no current row.
+        ' In that case every field of the returned object is left at its default.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		dados.Num_obrv = Me.Num_obrv
 		dados.Empresa_obrv = Me.Empresa_obrv
 		dados.Obra_obrv = Me.Obra_obrv

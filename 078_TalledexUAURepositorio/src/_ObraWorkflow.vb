@@ -1165,9 +1165,9 @@ Public Sub Delete(ByVal Empresa_owf As Int16 , ByVal NumVcwf_owf As Int32 , ByVa
     End Sub
     Public Function GetInfoData() As ObraWorkflowInfo
         Dim objObraWorkflowInfo As New ObraWorkflowInfo
-        ' Fields are read unless the view is at both BOF and EOF, which ADODB reports for an
-        ' empty recordset. In that case an info with default values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' Fields are read only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise an info with default values is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objObraWorkflowInfo.NumVcwf_owf = Me.NumVcwf_owf
             objObraWorkflowInfo.NumWorkflow_owf = Me.NumWorkflow_owf
             objObraWorkflowInfo.Empresa_owf = Me.Empresa_owf

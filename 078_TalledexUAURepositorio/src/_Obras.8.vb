@@ -19,13 +19,13 @@ Partial Public MustInherit Class _Obras
         Dim lRecord As New ObrasInfo
 
         '// Recupera os valores da linha, caso exista em registro para o objeto de informação
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
-            ' The copy below is skipped only when EOF and BOF are both true, which happens
-            ' only for an empty view. In that case the new ObrasInfo is returned untouched.
-            ' Cod_obr, Fisc_obr and Descr_obr have no IsColumnNull test, so they are read
-            ' straight from the current row. Any column added to this plain form gets no null
-            ' handling here.
+            ' The copy below is skipped when EOF or BOF is true, that is, when the view has
+            ' no current row. In that case the new ObrasInfo is returned untouched. Cod_obr,
+            ' Fisc_obr and Descr_obr have no IsColumnNull test, so they are read straight
+            ' from the current row. Any column added to this plain form gets no null handling
+            ' here.
             lRecord.Cod_obr = Cod_obr
             lRecord.Fisc_obr = Fisc_obr
             lRecord.Descr_obr = Descr_obr
@@ -149,7 +149,7 @@ Partial Public MustInherit Class _Obras
             If Me.IsColumnNull("NumPcbAvulsoPIX_obr") Then Me.SetColumnNull("NumPcbAvulsoPIX_obr") Else lRecord.NumPcbAvulsoPIX_obr = NumPcbAvulsoPIX_obr
         End If
 
-        ' The result is never Nothing. For an empty view, every member still holds its
+        ' The result is never Nothing. With no current row, every member still holds its
         ' ObrasInfo default, so a non-Nothing result does not show that a row was found.
         Return lRecord
 

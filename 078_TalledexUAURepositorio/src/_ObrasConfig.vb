@@ -1050,9 +1050,9 @@ Partial Public MustInherit Class _ObrasConfig
 		Public Function GetInfoData() As ObrasConfigInfo
 			Dim objInfo As ObrasConfigInfo = New ObrasConfigInfo()
 
-			' Fields are copied unless the view is at both BOF and EOF, as in an empty set. In
-			' that case the info comes back with its default values.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' Fields are copied only when there is a current row, that is, when the view is at
+			' neither BOF nor EOF. Otherwise the info comes back with its default values.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				objInfo.Num_ocf = Me.Num_ocf
 				objInfo.Empresa_ocf = Me.Empresa_ocf
 				objInfo.Obra_ocf = Me.Obra_ocf

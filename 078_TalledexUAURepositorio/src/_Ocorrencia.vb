@@ -1345,9 +1345,9 @@ Public MustInherit Class _Ocorrencia
 
 		Dim objOcorrenciaInfo As OcorrenciaInfo = New OcorrenciaInfo
 
-		' Fields are copied unless BOF and EOF are both true, which is the empty-recordset
-		' state. In that case a blank OcorrenciaInfo is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when neither BOF nor EOF is true, that is, when there is
+		' a current row. Otherwise a blank OcorrenciaInfo is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objOcorrenciaInfo.Num_oco = Me.Num_oco
 			objOcorrenciaInfo.Descr_oco = Me.Descr_oco

@@ -624,9 +624,9 @@ Public MustInherit Class _OcorrenciaAutomaticaParcela
 
     Public Function GetInfoData() As OcorrenciaAutomaticaParcelaInfo
         Dim objInfo As New OcorrenciaAutomaticaParcelaInfo()
-        ' Values are copied unless the view is both BOF and EOF, as with an empty set. An empty
-        ' set returns a new Info with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Values are copied only when the view is at neither BOF nor EOF, that is, when there
+        ' is a current row. Otherwise a new Info with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.NumOca_oap = NumOca_oap
             objInfo.TipoPar_oap = TipoPar_oap
         End If

@@ -922,9 +922,9 @@ Public MustInherit Class _OcorrenciaDiarioObra
 
 		Public Function GetInfoData() as OcorrenciaDiarioObraInfo
 			Dim objOcorrenciaDiarioObraInfo As OcorrenciaDiarioObraInfo = New OcorrenciaDiarioObraInfo()
-			' Fields are copied unless the cursor is at both BOF and EOF, which is the case for an
-			' empty set. In that case an info object with no values set is returned.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' Fields are copied only when there is a current row, that is, when the cursor is at
+			' neither BOF nor EOF. Otherwise an info object with no values set is returned.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				objOcorrenciaDiarioObraInfo.NumOco_odo = Me.NumOco_odo
 				objOcorrenciaDiarioObraInfo.NumDiario_odo = Me.NumDiario_odo
 				If Me.IsColumnNull(ColumnNames.Motivo_odo) Then

@@ -700,13 +700,13 @@ Public MustInherit Class _OcorrenciaEnvioLote
 
 #Region "Retorna Dados do objeto para Update, Insert, Delete"
 	''' <summary>
-	''' For an empty recordset, where BOF and EOF are both true, the returned object keeps its
-	''' default values and no column is read.
+	''' With no current row, where BOF or EOF is true, the returned object keeps its default
+	''' values and no column is read.
 	''' </summary>
 	Public Function GetInfoData() As OcorrenciaEnvioLoteInfo
 		Dim objOcorrenciaEnvioLoteInfo As New OcorrenciaEnvioLoteInfo()
 
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 			objOcorrenciaEnvioLoteInfo.NumRecLot_ocEvLt = Me.NumRecLot_ocEvLt
 

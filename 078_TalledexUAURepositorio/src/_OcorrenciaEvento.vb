@@ -674,9 +674,9 @@ Public MustInherit Class _OcorrenciaEvento
     ''' </summary>
     Public Function GetInfoData() As OcorrenciaEventoInfo
         Dim objInfo As New OcorrenciaEventoInfo()
-        ' EOF and BOF are both true only on an empty recordset. In that case nothing is copied
-        ' and a blank info object is returned.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' EOF or BOF is true when there is no current row. In that case nothing is copied and
+        ' a blank info object is returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.CodEmp_ocEvt = CodEmp_ocEvt
             objInfo.CodEvento_ocEvt = CodEvento_ocEvt
             objInfo.NumOcorrencia_ocEvt = NumOcorrencia_ocEvt

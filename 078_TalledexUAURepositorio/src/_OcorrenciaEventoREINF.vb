@@ -1576,9 +1576,9 @@ Public MustInherit Class _OcorrenciaEventoREINF
 
 		Dim objOcorrenciaEventoREINFInfo As OcorrenciaEventoREINFInfo = New OcorrenciaEventoREINFInfo()
 
-		' The info keeps its default values only when EOF and BOF are both true, which in ADO
-		' means the view has no rows.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The info keeps its default values when EOF or BOF is true, which in ADO means the
+		' view has no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objOcorrenciaEventoREINFInfo.Num_oevtr = Me.Num_oevtr
 			objOcorrenciaEventoREINFInfo.NumEvento_oevtr = Me.NumEvento_oevtr

@@ -800,9 +800,9 @@ End Sub
     Public Function GetInfoData() As OcorrenciaLoteEventoREINFInfo
         Dim infoData As New OcorrenciaLoteEventoREINFInfo
 
-        ' EOF and BOF together mean the rowset is empty. The info is then returned with no
+        ' EOF or BOF means there is no current row. The info is then returned with no
         ' values copied.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             infoData.Num_oloevtr = Me.Num_oloevtr
             infoData.NumLote_oloevtr = Me.NumLote_oloevtr

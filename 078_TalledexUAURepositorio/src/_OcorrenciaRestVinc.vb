@@ -932,9 +932,9 @@ Public MustInherit Class _OcorrenciaRestVinc
 	Public Overloads Function GetInfoData() As OcorrenciaRestVincInfo
 		Dim objInfo As OcorrenciaRestVincInfo = New OcorrenciaRestVincInfo()
 
-		' The fields are copied unless BOF and EOF are both set. When both are set, the returned
-		' object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when neither BOF nor EOF is set. When either is set, the
+		' returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.NumOco_orv = Me.NumOco_orv
 			objInfo.NumOcr_orv = Me.NumOcr_orv
 			objInfo.DataCad_orv = Me.DataCad_orv

@@ -1227,9 +1227,9 @@ Public MustInherit Class _OcorrenciaRestricao
     Public Function GetInfoData() As OcorrenciaRestricaoInfo
         Dim objOcorrenciaRestricaoInfo As New OcorrenciaRestricaoInfo()
 
-        ' Values are copied only when the recordset is not empty, meaning not both EOF and
-        ' BOF. For an empty recordset the returned object keeps its default values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' Values are copied only when there is a current row, meaning neither EOF nor BOF.
+        ' Otherwise the returned object keeps its default values.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objOcorrenciaRestricaoInfo.Num_ocr = Me.Num_ocr
             objOcorrenciaRestricaoInfo.Descr_ocr = Me.Descr_ocr
             objOcorrenciaRestricaoInfo.RecDesp_ocr = Me.RecDesp_ocr

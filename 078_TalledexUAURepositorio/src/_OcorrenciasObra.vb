@@ -472,9 +472,9 @@ Public Sub Delete(Num_ocob as Int32)
     ''' </summary>
     Public Function GetInfoData() As OcorrenciasObraInfo
         Dim objOcorrenciasObraInfo As New OcorrenciasObraInfo
-        ' This test is false only when the recordset is both BOF and EOF, that is, empty. In
-        ' that case an info object with no values set is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This test is false when the recordset is at BOF or EOF, that is, when there is no
+        ' current row. In that case an info object with no values set is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objOcorrenciasObraInfo.Num_ocob = Me.Num_ocob
             ' A NULL description leaves Descricao_ocob unset on the returned info object.
             If Me.IsColumnNull("Descricao_ocob") Then

@@ -730,9 +730,9 @@ Inherits SqlClientEntity
 
     Public Function GetInfoData() As OfertaTerrenoInfo
         Dim objInfo As OfertaTerrenoInfo = New OfertaTerrenoInfo()
-        ' EOF and BOF are both true only when there is no current data. In that case the returned
-        ' object keeps all its default values.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current data. In that case the returned object
+        ' keeps all its default values.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             objInfo.CodTerr_Of = Me.CodTerr_Of
             objInfo.Num_Of = Me.Num_Of
             objInfo.CodOfertante_Of = Me.CodOfertante_Of

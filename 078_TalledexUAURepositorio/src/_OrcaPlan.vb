@@ -868,9 +868,9 @@ Public MustInherit Class _OrcaPlan
 
 			Dim objOrcaPlanInfo As New OrcaPlanInfo()
 
-			' The condition is false only when BOF and EOF are both set, i.e. the view has no
-			' rows. In that case the returned object keeps its default values.
-			If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+			' The condition is false when BOF or EOF is set, i.e. the view has no current
+			' row. In that case the returned object keeps its default values.
+			If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 				
 				objOrcaPlanInfo.Num_op = Me.Num_op
                 objOrcaPlanInfo.Prod_op = Me.Prod_op

@@ -1681,8 +1681,9 @@ Public MustInherit Class _OrcaPlanInsumo
     End Sub
 
     ''' <summary>
-    ''' Builds an info object from the current row. Fields are copied unless the view is at both BOF
-    ''' and EOF, as with an empty recordset. In that case a blank info object is returned.
+    ''' Builds an info object from the current row. Fields are copied only when there is a current
+    ''' row, that is, when the view is at neither BOF nor EOF. Otherwise a blank info object is
+    ''' returned.
     ''' </summary>
     Public Function GetInfoData() As OrcaPlanInsumoInfo
 
@@ -1690,7 +1691,7 @@ Public MustInherit Class _OrcaPlanInsumo
         Dim objOrcaPlanInsumoInfo As New OrcaPlanInsumoInfo()
 #Enable Warning CC0236 ' Disposables over scopes
 
-        If Not Me.DefaultView.EOF OrElse
+        If Not Me.DefaultView.EOF AndAlso
             Not Me.DefaultView.BOF Then
 
             objOrcaPlanInsumoInfo.Num_opi = Me.Num_opi

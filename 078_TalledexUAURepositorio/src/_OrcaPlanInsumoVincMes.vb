@@ -1155,9 +1155,9 @@ Public MustInherit Class _OrcaPlanInsumoVincMes
 
     Public Function GetInfoData() As OrcaPlanInsumoVincMesInfo
         Dim objInfo As New OrcaPlanInsumoVincMesInfo()
-        ' The copy is skipped only when EOF and BOF are both set, which ADO reports for an
-        ' empty recordset. In that case the caller gets an info object with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when EOF or BOF is set, that is, when there is no current
+        ' row. In that case the caller gets an info object with default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Num_opiv = Me.Num_opiv
             objInfo.NumOpi_opiv = Me.NumOpi_opiv
             objInfo.MesVinc_opiv = Me.MesVinc_opiv

@@ -1191,9 +1191,9 @@ Public MustInherit Class _OrcaPlanTotal
     Public Function GetInfoData() As OrcaPlanTotalInfo
         Dim TmpInfo As OrcaPlanTotalInfo = New OrcaPlanTotalInfo()
 
-        ' On an empty recordset both EOF and BOF are true, so the info is returned with default
-        ' values (Num_opt 0, Obra_opt Nothing).
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row EOF or BOF is true, so the info is returned with default values
+        ' (Num_opt 0, Obra_opt Nothing).
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             TmpInfo.Num_opt = Me.Num_opt
             TmpInfo.NumOp_opt = Me.NumOp_opt
             TmpInfo.Empresa_opt = Me.Empresa_opt

@@ -1454,14 +1454,14 @@ Public MustInherit Class _Orcamento
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new OrcamentoInfo. The guard is false only when EOF and
-	''' BOF are both true, as with an empty set. In that case the info is returned with none of
-	''' its fields assigned.
+	''' Copies the current row into a new OrcamentoInfo. The guard is false when EOF or BOF is
+	''' true, that is, when there is no current row. In that case the info is returned with
+	''' none of its fields assigned.
 	''' </summary>
 	Public Function GetInfoData() As OrcamentoInfo
 
 		Dim infoData As New OrcamentoInfo()
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			infoData.Empresa_orc = Me.Empresa_orc
 			infoData.Obra_orc = Me.Obra_orc
 			infoData.Cod_orc = Me.Cod_orc

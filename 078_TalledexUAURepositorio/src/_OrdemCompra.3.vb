@@ -183,9 +183,9 @@ Partial Public MustInherit Class _OrdemCompra
 	Public Function GetInfoData() As OrdemCompraInfo
 		Dim objDadosInfo As New OrdemCompraInfo
 
-		' EOF and BOF together mean no rows are loaded. The info comes back with every field at
-		' its default value.
-		If DefaultView.EOF AndAlso DefaultView.BOF Then
+		' EOF or BOF means there is no current row. In that case the info comes back with every
+		' field at its default value.
+		If DefaultView.EOF OrElse DefaultView.BOF Then
 			Return objDadosInfo
 		End If
 

@@ -2153,9 +2153,9 @@ Public MustInherit Class _PagamentosSI
 		Public Function GetInfoData() As PagamentosSIInfo
 			'Não posso conseguir informações se não tem registros
 			Dim objPagamentosSIInfo As New PagamentosSIInfo
-				' The copy is skipped only when EOF and BOF are both set, which ADO reports for an
-				' empty recordset. In that case an info object with default values is returned.
-				If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then			
+				' The copy is skipped when EOF or BOF is set, that is, when there is no current
+				' row. In that case an info object with default values is returned.
+				If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then			
 					
 						objPagamentosSIInfo.Empresa_psi = Empresa_psi 
 					

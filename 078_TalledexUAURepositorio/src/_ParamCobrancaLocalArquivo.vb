@@ -555,9 +555,9 @@ Public MustInherit Class _ParamCobrancaLocalArquivo
     Public Overloads Function GetInfoData() As ParamCobrancaLocalArquivoInfo
 
         Dim objParamCobrancaLocalArquivoInfo As ParamCobrancaLocalArquivoInfo = New ParamCobrancaLocalArquivoInfo()
-        ' The fields are copied unless the view is both at EOF and BOF, which means it is empty.
-        ' On an empty view the caller gets a new info with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The fields are copied only when the view is at neither EOF nor BOF, that is, when
+        ' there is a current row. Otherwise the caller gets a new info with default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objParamCobrancaLocalArquivoInfo.Empresa_pcla = Me.Empresa_pcla
             objParamCobrancaLocalArquivoInfo.NumPadraoCobranca_pcla = Me.NumPadraoCobranca_pcla
             objParamCobrancaLocalArquivoInfo.NumLocArqBancario_pcla = Me.NumLocArqBancario_pcla

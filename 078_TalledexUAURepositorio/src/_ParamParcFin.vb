@@ -442,9 +442,9 @@ Public MustInherit Class _ParamParcFin
 
 	Public Function GetInfoData() As ParamParcFinInfo
 		Dim objInfo As New ParamParcFinInfo()
-		' The condition fails only when the recordset is both EOF and BOF, that is, empty. An
-		' empty recordset yields an info with default values.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The condition fails when the recordset is at EOF or BOF, that is, when there is no
+		' current row. Then it yields an info with default values.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.NumParam_ppf = Me.NumParam_ppf
 			objInfo.TipoCusta_ppf = Me.TipoCusta_ppf
 			objInfo.DiaVencimento_ppf = Me.DiaVencimento_ppf

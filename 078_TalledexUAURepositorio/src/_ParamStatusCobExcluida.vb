@@ -474,9 +474,9 @@ Public MustInherit Class _ParamStatusCobExcluida
 	Public Function GetInfoData() As ParamStatusCobExcluidaInfo
 		Dim objParamStatusCobExcluidaInfo As New ParamStatusCobExcluidaInfo
 
-		' When EOF and BOF are both true the set is empty. The returned info then keeps its
+		' When EOF or BOF is true there is no current row. The returned info then keeps its
 		' default values instead of reading a field.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			objParamStatusCobExcluidaInfo.NumParam_psce = Me.NumParam_psce
 			objParamStatusCobExcluidaInfo.IdParamParcFin_psce = Me.IdParamParcFin_psce
 			objParamStatusCobExcluidaInfo.IdStatusCobranca_psce = Me.IdStatusCobranca_psce

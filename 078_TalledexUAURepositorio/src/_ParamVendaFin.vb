@@ -2682,13 +2682,13 @@ End Function
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. The test fails only when BOF and EOF are both
-	''' true, which for an ADO recordset means it has no rows. In that case an empty info object is
+	''' Copies the current row into a new info object. The test fails when BOF or EOF is true, which
+	''' for an ADO recordset means it has no current row. In that case an empty info object is
 	''' returned.
 	''' </summary>
 	Public Function GetInfoData() As ParamVendaFinInfo
 		Dim objInfo As ParamVendaFinInfo = New ParamVendaFinInfo()
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.NumParam_pvf = Me.NumParam_pvf
 			objInfo.Empresa_pvf = Me.Empresa_pvf
 			objInfo.Obra_pvf = Me.Obra_pvf

@@ -1090,9 +1090,9 @@ Public MustInherit Class _ParametroCobCertificado
     Public Function GetInfoData() As ParametroCobCertificadoInfo
         Dim objinfo As New ParametroCobCertificadoInfo
         With objinfo
-        ' For an empty recordset, where EOF and BOF are both true, a blank info comes back with
-        ' every field at its default.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row, where EOF or BOF is true, a blank info comes back with every
+        ' field at its default.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
         
 			.Codigo_pcc = Me.Codigo_pcc 
 			.EmprPcb_pcc = Me.EmprPcb_pcc 

@@ -245,15 +245,15 @@ Partial Public MustInherit Class _ParametroCobranca
     End Sub
 
     ''' <summary>
-    ''' Builds a new info from the current row. Fields are copied unless the view is at both BOF and
-    ''' EOF, which in ADO means there are no records; then an info with only default values is
-    ''' returned.
+    ''' Builds a new info from the current row. Fields are copied only when there is a current row,
+    ''' that is, when the view is at neither BOF nor EOF; otherwise an info with only default values
+    ''' is returned.
     ''' </summary>
     Public Function GetInfoData() As ParametroCobrancaInfo
 
         Dim objParametroCobrancaInfo As New ParametroCobrancaInfo
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objParametroCobrancaInfo.Empresa_pcb = Empresa_pcb
             objParametroCobrancaInfo.Num_pcb = Num_pcb
             ' For a null column the info property is not assigned and keeps its default.

@@ -527,7 +527,7 @@ Public Function GetInfoData() As ParametroCobrancaObraTipoParcInfo
 			    
 	' When the view has no current position, the info is returned with every field at its
 	' default value.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF  Then
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF  Then
 		objParametroCobrancaObraTipoParcInfo.TipoParc_pot = Me.TipoParc_pot 
 		objParametroCobrancaObraTipoParcInfo.Empresa_pot = Me.Empresa_pot 
 		objParametroCobrancaObraTipoParcInfo.Obra_pot = Me.Obra_pot 

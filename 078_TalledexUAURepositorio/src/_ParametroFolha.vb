@@ -2512,9 +2512,9 @@ Public MustInherit Class _ParametroFolha
     ''' </summary>
     Public Function GetInfoData() As ParametroFolhaInfo
         Dim objInfo As ParametroFolhaInfo = New ParametroFolhaInfo()
-        ' The test fails only when BOF and EOF are both true, which ADO reports for an empty
-        ' recordset. In that case a blank info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when BOF or EOF is true, that is, when there is no current row. In
+        ' that case a blank info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Num_parF = Me.Num_parF
             If MyBase.IsColumnNull("DescIRDep_parF") Then
                 MyBase.SetColumnNull("DescIRDep_parF")

@@ -1531,9 +1531,9 @@ Public MustInherit Class _ParametroGeral
 	''' </summary>
 	Public Function GetInfoData()as ParametroGeralInfo
 		Dim parametrogeral As ParametroGeralInfo = New ParametroGeralInfo
-		' EOF and BOF both true means the recordset has no rows. In that case the returned object
-		' keeps its default values instead of raising.
-		If Not(Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		' EOF or BOF true means the recordset has no current row. In that case the returned
+		' object keeps its default values instead of raising.
+		If Not(Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			parametrogeral.NumCons_Ipgr = Me.NumCons_pgr
 			parametrogeral.Parametro_Ipgr = Me.Parametro_pgr
 			parametrogeral.Tipo_Ipgr = Me.Tipo_pgr

@@ -2628,15 +2628,15 @@ Public MustInherit Class _ParametroRescisao
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty set, Eof and Bof both hold, and
-    ''' an info object with no values set is returned. The check passes whenever either flag is
+    ''' Copies the current row into a new info object. With no current row, Eof or Bof holds, and
+    ''' an info object with no values set is returned. The check passes only when both flags are
     ''' clear.
     ''' </summary>
     Public Function GetInfoData() As ParametroRescisaoInfo
 
         Dim objParametroRescisaoInfo As ParametroRescisaoInfo = New ParametroRescisaoInfo()
 
-        If Not Me.DefaultView.Eof OrElse Not Me.DefaultView.Bof Then
+        If Not Me.DefaultView.Eof AndAlso Not Me.DefaultView.Bof Then
 
             objParametroRescisaoInfo.NumCapRH_pRes = NumCapRH_pRes
             objParametroRescisaoInfo.Num_pRes = Num_pRes

@@ -1431,9 +1431,9 @@ Public MustInherit Class _ParametrosProjContrato
 
     Public Function GetInfoData() As ParametrosProjContratoInfo
         Dim objParmsProjInfo As New ParametrosProjContratoInfo
-        ' A recordset with no rows is at both BOF and EOF. In that case a new Info with default
-        ' values is returned and no field is read.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' A recordset with no current row is at BOF or EOF. In that case a new Info with
+        ' default values is returned and no field is read.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objParmsProjInfo.Empresa_parcont = Me.Empresa_parcont
             objParmsProjInfo.CodCont_parcont = Me.CodCont_parcont
             objParmsProjInfo.DataIniMed_parcont = Me.DataIniMed_parcont

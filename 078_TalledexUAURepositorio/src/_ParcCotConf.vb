@@ -1594,9 +1594,9 @@ Public Function GetInfoData () As ParcCotConfInfo
 
 	Dim objParcCotConfInfo As New ParcCotConfInfo()
 
-	' The copy is skipped only when the view is at both BOF and EOF, and a default info is then
-	' returned.
-	If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+	' The copy is skipped when the view is at BOF or EOF, so that there is no current row, and
+	' a default info is then returned.
+	If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 		
 		objParcCotConfInfo.Empresa_parc = Empresa_parc
 		

@@ -1024,9 +1024,9 @@ Public MustInherit Class _ParcFinGerada
 	
     Public Function GetInfoData() As ParcFinGeradaInfo
 		Dim objParcFinGeradaInfo as New ParcFinGeradaInfo
-		' The fields are copied unless the view is at both BOF and EOF, as happens with no rows.
-		' In that case the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objParcFinGeradaInfo.Empresa_pfg = Me.Empresa_pfg
 			objParcFinGeradaInfo.Obra_pfg = Me.Obra_pfg
 			objParcFinGeradaInfo.NumVend_pfg = Me.NumVend_pfg

@@ -847,10 +847,10 @@ End	Sub
 
 	Public	Function GetInfoData() As ParcProcDDAInfo
 		Dim Data As ParcProcDDAInfo	= New ParcProcDDAInfo()
-		' The condition fails only when the view is at both BOF and EOF, that is, when it is
-		' empty. In that case the returned info has no values set. Columns that are NULL are left
+		' The condition fails when the view is at BOF or EOF, that is, when it has no current
+		' row. In that case the returned info has no values set. Columns that are NULL are left
 		' unset on Data.
-		If	Not	Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If	Not	Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		Data.[Id_pdda] = [Id_pdda]
 		If IsColumnNull(ColumnNames.IdTdda_pdda) Then
 			Me.SetColumnNull(ColumnNames.IdTdda_pdda)

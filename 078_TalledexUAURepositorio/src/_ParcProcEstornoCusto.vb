@@ -905,9 +905,9 @@ Public MustInherit Class _ParcProcEstornoCusto
 		
 		Dim info As New ParcProcEstornoCustoInfo()
 				
-		' The fields are copied unless EOF and BOF are both true, which in ADO marks an empty set.
-		' In that case an Info with default values is returned.
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' The fields are copied only when neither EOF nor BOF is true, that is, when there is a
+		' current row. Otherwise an Info with default values is returned.
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
 			info.NumCont_pest = Me.NumCont_pest
 				info.NumParc_pest = Me.NumParc_pest

@@ -249,13 +249,13 @@ Partial Public MustInherit Class _ParcProcIntegracao
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the view is at both BOF and EOF, as with no
-    ''' rows, the info comes back with nothing assigned.
+    ''' Copies the current row into a new info. When the view is at BOF or EOF, so that there is
+    ''' no current row, the info comes back with nothing assigned.
     ''' </summary>
     Public Function GetInfoData() As ParcProcIntegracaoInfo
         Dim objParcProcIntegracaoInfo As New ParcProcIntegracaoInfo
-        ' The copy is skipped only when both flags are set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when either flag is set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objParcProcIntegracaoInfo.Empresa_Proc = Me.Empresa_Proc
             objParcProcIntegracaoInfo.Num_Proc = Me.Num_Proc
             objParcProcIntegracaoInfo.Obra_Proc = Me.Obra_Proc

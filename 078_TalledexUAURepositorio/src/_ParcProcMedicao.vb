@@ -2108,9 +2108,9 @@ Public MustInherit Class _ParcProcMedicao
 
         Dim objInfoData As ParcProcMedicaoInfo = New ParcProcMedicaoInfo()
 
-        ' Fields are copied unless the view is at both BOF and EOF, which is the empty-set case.
-        ' In that case the info comes back with no values copied into it.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the info comes back with no values copied into it.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInfoData.Empresa_Proc = Me.Empresa_Proc
 

@@ -14,9 +14,9 @@ Partial Public MustInherit Class _Parc_Proc
 
         ' A fresh Info object is built on every call, and this method keeps no reference to it.
         Dim __Info As New Parc_ProcInfo
-        ' The copy is skipped only when both EOF and BOF are true, which is how ADO reports an
-        ' empty recordset. In that case the Info is returned exactly as its constructor left it.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' The copy is skipped when EOF or BOF is true, which is how ADO reports that there is no
+        ' current row. In that case the Info is returned exactly as its constructor left it.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
             ' Empresa_proc, Obra_Proc, Num_Proc and NumParc_Proc are read without a null test,
             ' unlike the columns that follow.
             __Info.Empresa_proc = Me.Empresa_proc
@@ -286,7 +286,7 @@ Partial Public MustInherit Class _Parc_Proc
         End If
 
         ' This is returned whether or not a row was copied, so the result is never Nothing.
-        ' Callers cannot use Nothing to detect an empty recordset.
+        ' Callers cannot use Nothing to detect a missing row.
         Return __Info
 
     End Function

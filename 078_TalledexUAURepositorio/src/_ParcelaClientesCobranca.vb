@@ -1606,9 +1606,9 @@ Public MustInherit Class _ParcelaClientesCobranca
 	
 		Dim objParcelaClientesCobrancaInfo As New ParcelaClientesCobrancaInfo()
 
-		' If the recordset is empty, both EOF and BOF are true. The info is then returned with
-		' every field at its default: zero for numbers and Nothing for strings.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		' If there is no current row, EOF or BOF is true. The info is then returned with every
+		' field at its default: zero for numbers and Nothing for strings.
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 			objParcelaClientesCobrancaInfo.Id_pcc = Me.Id_pcc
 			objParcelaClientesCobrancaInfo.Empresa_pcc = Me.Empresa_pcc
 			objParcelaClientesCobrancaInfo.Obra_pcc = Me.Obra_pcc

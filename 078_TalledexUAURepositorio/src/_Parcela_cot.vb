@@ -675,9 +675,9 @@ Public MustInherit Class _Parcela_cot
     Public Function GetInfoData() As Parcela_cotInfo
         Dim objParcela_cotInfo As New Parcela_cotInfo()
 
-        ' EOF and BOF together mean the view has no rows. In that case the returned info object is
+        ' EOF or BOF means the view has no current row. In that case the returned info object is
         ' new and has none of its fields assigned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objParcela_cotInfo.Empresa_parc = Me.Empresa_parc
             objParcela_cotInfo.NumCot_parc = Me.NumCot_parc

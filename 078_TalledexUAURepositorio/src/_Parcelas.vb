@@ -856,9 +856,9 @@ Public MustInherit Class _Parcelas
 
 	Public Function GetInfoData() As ParcelasInfo
 		Dim objParcelasInfo As ParcelasInfo = New ParcelasInfo()
-		' The block is skipped only when BOF and EOF are both set, which ADO reports for a
-		' recordset with no rows. The caller then gets an info object with nothing assigned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The block is skipped when BOF or EOF is set, which ADO reports when there is no
+		' current row. The caller then gets an info object with nothing assigned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objParcelasInfo.Tipo_par = Tipo_par
 			objParcelasInfo.Descricao_par = Descricao_par
 			objParcelasInfo.AtInat_par = AtInat_par

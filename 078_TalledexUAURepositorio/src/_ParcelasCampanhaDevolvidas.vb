@@ -1547,9 +1547,9 @@ Public MustInherit Class _ParcelasCampanhaDevolvidas
     ''' </summary>
     Public Function GetInfoData() As ParcelasCampanhaDevolvidasInfo
         Dim objParcelasCampanhaDevolvidasInfo As New ParcelasCampanhaDevolvidasInfo()
-        ' Fields are copied unless EOF and BOF are both set, which ADO reports for an empty
-        ' set. In that case the returned info keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when neither EOF nor BOF is set, that is, when there is a
+        ' current row. Otherwise the returned info keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objParcelasCampanhaDevolvidasInfo.ID_pcd = Me.ID_pcd
             objParcelasCampanhaDevolvidasInfo.Empresa_pcd = Me.Empresa_pcd
             objParcelasCampanhaDevolvidasInfo.Obra_pcd = Me.Obra_pcd

@@ -1700,15 +1700,15 @@ Public MustInherit Class _ParcelasCriadasNaRenegociacao
 #Region "MetodosForaDoPadraoVBSA"
 
     ''' <summary>
-    ''' This copies the current row into a new info object. When the recordset is empty, the object
-    ''' is returned with its default values.
+    ''' This copies the current row into a new info object. When there is no current row, the
+    ''' object is returned with its default values.
     ''' </summary>
     Public Function GetInfoData () as ParcelasCriadasNaRenegociacaoInfo
 
         Dim objParcelasCriadasNaRenegociacaoInfo as ParcelasCriadasNaRenegociacaoInfo = New ParcelasCriadasNaRenegociacaoInfo()
-        ' This is false only when EOF and BOF are both true, which is the empty recordset. A
-        ' cursor merely past the end still passes this check.
-        If Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF Then
+        ' This is false when EOF or BOF is true, that is, when there is no current row. A
+        ' cursor past the end fails this check too.
+        If Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF Then
 
             objParcelasCriadasNaRenegociacaoInfo.Num_pcr = Me.Num_pcr
             objParcelasCriadasNaRenegociacaoInfo.Empresa_pcr = Me.Empresa_pcr

@@ -2068,9 +2068,10 @@ Public MustInherit Class _ParcelasRelacionadas
     ''' </summary>
     Public Function GetInfoData() As ParcelasRelacionadasInfo
         Dim StockInfo As New ParcelasRelacionadasInfo()
-        ' The fields are copied unless EOF and BOF are both true, which is the empty-recordset
-        ' case. With no rows the info returns with default values and ID_prp is 0.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' The fields are copied only when neither EOF nor BOF is true, that is, when there is
+        ' a current row. With no current row the info returns with default values and ID_prp
+        ' is 0.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             StockInfo.ID_prp = Me.ID_prp
             StockInfo.IDrap_prp = Me.IDrap_prp
             StockInfo.Banco_prp = Me.Banco_prp

@@ -957,10 +957,10 @@ Public MustInherit Class _PassoWorkFlowSeq
 
         Dim objPassoWorkFlowSeqInfo As New PassoWorkFlowSeqInfo
 
-        ' Copies when either EOF or BOF is false, so an empty set (both true) returns an info
-        ' with all defaults. NumSeq and Caminho are assigned only when not null; otherwise the
-        ' returned info keeps its own value for them.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' Copies only when both EOF and BOF are false, so with no current row (either true) it
+        ' returns an info with all defaults. NumSeq and Caminho are assigned only when not
+        ' null; otherwise the returned info keeps its own value for them.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objPassoWorkFlowSeqInfo.NumPasso_pwfs = Me.NumPasso_pwfs
             objPassoWorkFlowSeqInfo.NumWorkflow_pwfs = Me.NumWorkflow_pwfs
             objPassoWorkFlowSeqInfo.NumVcwf_pwfs = Me.NumVcwf_pwfs

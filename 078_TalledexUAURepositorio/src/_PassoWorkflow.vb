@@ -2268,9 +2268,9 @@ Public MustInherit Class _PassoWorkflow
 
         Dim retInfo As New PassoWorkflowInfo
 
-        ' With an empty recordset both EOF and BOF are true, and a fresh info object with its own
-        ' defaults is returned.
-        If (Not CType(Me.DefaultView, RecordsetClass).EOF) OrElse (Not CType(Me.DefaultView, RecordsetClass).BOF) Then
+        ' With no current row EOF or BOF is true, and a fresh info object with its own defaults
+        ' is returned.
+        If (Not CType(Me.DefaultView, RecordsetClass).EOF) AndAlso (Not CType(Me.DefaultView, RecordsetClass).BOF) Then
 
             retInfo.NumVcwf_pwf = Me.NumVcwf_pwf
             retInfo.NumWorkflow_pwf = Me.NumWorkflow_pwf

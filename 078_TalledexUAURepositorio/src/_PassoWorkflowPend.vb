@@ -1511,16 +1511,16 @@ Me.MultiplaResposta_pwfp = objPassoWorkflowPendInfo.MultiplaResposta_pwfp
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is empty, BOF and EOF are
-    ''' both true and the object comes back with no values set from the row.
+    ''' Copies the current row into a new info object. When the view has no current row, BOF
+    ''' or EOF is true and the object comes back with no values set from the row.
     ''' </summary>
     Public Function GetInfoData() As PassoWorkflowPendInfo
 
         Dim objPassoWorkflowPendInfo As PassoWorkflowPendInfo = New PassoWorkflowPendInfo()
 
-        ' "And" here is the non-short-circuit form, so both flags are read. The block runs
-        ' whenever at least one of them is False.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' "Or" here is the non-short-circuit form, so both flags are read. The block runs
+        ' only when both of them are False.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
             objPassoWorkflowPendInfo.NumVtwf_pwfp = Me.NumVtwf_pwfp
 

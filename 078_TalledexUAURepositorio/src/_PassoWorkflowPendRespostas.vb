@@ -563,9 +563,9 @@ Public MustInherit Class _PassoWorkflowPendRespostas
 
         Dim objPassoWorkflowPendRespostasInfo As New PassoWorkflowPendRespostasInfo()
 
-        ' When the recordset is empty (both BOF and EOF), a fresh Info with default values is
+        ' When there is no current row (BOF or EOF), a fresh Info with default values is
         ' returned and no column is read.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objPassoWorkflowPendRespostasInfo
         End If
 

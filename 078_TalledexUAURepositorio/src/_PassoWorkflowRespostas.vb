@@ -645,10 +645,10 @@ Public MustInherit Class _PassoWorkflowRespostas
     ''' </summary>
     Public Function GetInfoData() As PassoWorkflowRespostasInfo
         Dim objPassoWorkflowRespostasInfo As PassoWorkflowRespostasInfo = New PassoWorkflowRespostasInfo()
-        ' The copy is skipped only when the view is at both EOF and BOF, which is the case
-        ' with no rows. The returned object is never Nothing; for an empty view it holds only
-        ' defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when the view is at EOF or BOF, that is, when there is no
+        ' current row. The returned object is never Nothing; with no current row it holds
+        ' only defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPassoWorkflowRespostasInfo.NumVcwf_pwr = Me.NumVcwf_pwr
             objPassoWorkflowRespostasInfo.NumWorkflow_pwr = Me.NumWorkflow_pwr
             objPassoWorkflowRespostasInfo.NumPasso_pwr = Me.NumPasso_pwr

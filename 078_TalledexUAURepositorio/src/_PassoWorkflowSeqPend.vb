@@ -1223,8 +1223,8 @@ Public MustInherit Class _PassoWorkflowSeqPend
 	Public Function GetInfoData() As PassoWorkflowSeqPendInfo
 		Dim objPassoWorkflowSeqPendInfo As New PassoWorkflowSeqPendInfo
 
-		'verifica se existe alguma linha no recordset
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' verifica se existe linha corrente no recordset
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			objPassoWorkflowSeqPendInfo.NumVtwf_pwsp = Me.NumVtwf_pwsp
 			objPassoWorkflowSeqPendInfo.NumPasso_pwsp = Me.NumPasso_pwsp

@@ -905,9 +905,9 @@ End Property
    Public Function GetInfoData() As PastaEstrutConsInfo
        Dim objPastaEstrutConsInfo As PastaEstrutConsInfo = New PastaEstrutConsInfo
 
-       ' The fields are copied unless BOF and EOF are both set, which in ADO means there are no
-       ' rows. In that case a default-filled object is returned, not Nothing.
-       If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+       ' The fields are copied only when neither BOF nor EOF is set, that is, when there is a
+       ' current row. Otherwise a default-filled object is returned, not Nothing.
+       If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
            objPastaEstrutConsInfo.NumPasta_pec = Me.NumPasta_pec
 
            objPastaEstrutConsInfo.TipoPasta_pec = Me.TipoPasta_pec

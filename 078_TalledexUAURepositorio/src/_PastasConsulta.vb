@@ -1324,9 +1324,9 @@ Public MustInherit Class _PastasConsulta
 
     Public Function GetInfoData() As PastasConsultaInfo
         Dim info As PastasConsultaInfo = New PastasConsultaInfo
-        ' The block is skipped only when the view is at both BOF and EOF. In that case a new
-        ' info object with default values is returned.
-        If (DefaultView.EOF = False) OrElse (DefaultView.BOF = False) Then
+        ' The block is skipped when the view is at BOF or EOF, that is, when there is no
+        ' current row. In that case a new info object with default values is returned.
+        If (DefaultView.EOF = False) AndAlso (DefaultView.BOF = False) Then
             info.Num_pst = Me.Num_pst
             info.Tipo_pst = Me.Tipo_pst
             ' NULL parent columns are left at the info object's default value instead of being

@@ -1267,9 +1267,10 @@ ByVal IntExt_pcg As Byte)
 
         Dim rInfo As New PastasConsultaGeralInfo()
 
-        ' Fields are copied unless the recordset is both BOF and EOF, which is the empty case. In
-        ' that case the caller gets an info with Nothing strings, the default date and 0.
-        If CType(Me.DefaultView, RecordsetClass).EOF = False OrElse CType(Me.DefaultView, RecordsetClass).BOF = False Then
+        ' Fields are copied only when there is a current row, that is, when the recordset is at
+        ' neither BOF nor EOF. Otherwise the caller gets an info with Nothing strings, the
+        ' default date and 0.
+        If CType(Me.DefaultView, RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, RecordsetClass).BOF = False Then
             rInfo.Cod_pcg = Cod_pcg
             rInfo.Descr_pcg = Descr_pcg
             rInfo.UsrCad_pcg = UsrCad_pcg

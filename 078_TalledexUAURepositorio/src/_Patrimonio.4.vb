@@ -12,11 +12,11 @@ Partial Public MustInherit Class _Patrimonio
 		
 		objInfo = New PatrimonioInfo
 		
-		' Fields are copied only when the cursor is not both at EOF and at BOF, which in ADO
-		' happens only for an empty recordset. With no rows, the caller gets a PatrimonioInfo
-		' whose members all keep their default values, not Nothing, so callers cannot use a null
-		' check to detect "no record".
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when the cursor is at neither EOF nor BOF, that is, on a
+		' current row. With no current row, the caller gets a PatrimonioInfo whose members all
+		' keep their default values, not Nothing, so callers cannot use a null check to detect
+		' "no record".
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' These first five members, and ValPrecoUnit_Pat, ValorVen_Pat, AprovDesap_Pat,
 			' Depreciar_Pat and ItemEssencial_pat further down, are read with no IsColumnNull
 			' check. The copy therefore relies on these columns always holding a value in the

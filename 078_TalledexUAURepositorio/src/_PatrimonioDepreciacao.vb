@@ -2306,9 +2306,9 @@ Private _joins As JoinsProxy = Nothing
     ''' </summary>
     Public Function GetInfoData() As PatrimonioDepreciacaoInfo
         Dim objInfo As PatrimonioDepreciacaoInfo = New PatrimonioDepreciacaoInfo()
-        ' The copy is skipped only when the view is at both EOF and BOF, which holds for an
-        ' empty recordset. An info object with no values set is then returned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' The copy is skipped when the view is at EOF or BOF, that is, when there is no
+        ' current row. An info object with no values set is then returned.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objInfo.DataInicio_PatDep = Me.DataInicio_PatDep
             objInfo.NumPat_PatDep = Me.NumPat_PatDep
             objInfo.DataTermino_PatDep = Me.DataTermino_PatDep

@@ -849,7 +849,7 @@ End Sub
     ''' </summary>
     Public Function GetInfoData() As PatrimonioHorasServInfo
         Dim ValueReturn As New PatrimonioHorasServInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
          ValueReturn.Num_phs = Me.Num_phs
          ValueReturn.Empresa_phs = Me.Empresa_phs
          ValueReturn.Obra_phs = Me.Obra_phs

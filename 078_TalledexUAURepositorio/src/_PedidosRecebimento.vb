@@ -3477,12 +3477,12 @@ Public MustInherit Class _PedidosRecebimento
     End Sub
 
     Public Function GetInfoData() As PedidosRecebimentoInfo
-        ' A new info is returned on every call. Its fields keep their defaults when the set is
-        ' empty or when a nullable column is NULL.
+        ' A new info is returned on every call. Its fields keep their defaults when there is
+        ' no current row or when a nullable column is NULL.
         Dim objPedidosRecebimentoInfo As PedidosRecebimentoInfo = New PedidosRecebimentoInfo()
 
-        ' EOF and BOF are both true only for an empty set. In that case nothing is copied.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row. In that case nothing is copied.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objPedidosRecebimentoInfo.Num_pr = Me.Num_pr
             objPedidosRecebimentoInfo.Empresa_pr = Me.Empresa_pr

@@ -1254,9 +1254,9 @@ Public MustInherit Class _PendenTemp
 	Public Function GetInfoData() As PendenTempInfo
 		Dim objPendenTempInfo As New PendenTempInfo()
 
-		' This is False only when the view is at both BOF and EOF, which in ADO means it has no
-		' rows. In that case a blank PendenTempInfo is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This is False when the view is at BOF or EOF, which in ADO means it has no current
+		' row. In that case a blank PendenTempInfo is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objPendenTempInfo.Cont_Pent = Me.Cont_Pent
 			objPendenTempInfo.QuemR_pent = Me.QuemR_pent

@@ -2444,14 +2444,14 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
 
     ''' <summary>
     ''' Copies the current row into a new info. Nullable columns are copied only when not null;
-    ''' otherwise the info keeps its default for that field. When the view is at both BOF and
-    ''' EOF, a new info with no field set is returned.
+    ''' otherwise the info keeps its default for that field. When the view is at BOF or EOF, so
+    ''' that there is no current row, a new info with no field set is returned.
     ''' </summary>
     Public Function GetInfoData() As PendenciaInfo
         Dim objPendenciaInfo As New PendenciaInfo
 
-        ' The condition is false only when EOF and BOF are both true.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when EOF or BOF is true, that is, when there is no current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPendenciaInfo.QuemR_Pen = Me.QuemR_Pen
             objPendenciaInfo.QdoL_pen = Me.QdoL_pen
             objPendenciaInfo.Num_pen = Me.Num_pen

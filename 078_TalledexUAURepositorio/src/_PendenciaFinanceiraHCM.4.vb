@@ -345,9 +345,9 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
     ''' </summary>
     Public Function GetInfoData() As PendenciaFinanceiraHCMInfo
         Dim objPendenciaFinanceiraHCMInfo As New PendenciaFinanceiraHCMInfo
-        ' Because of OrElse, the copy runs unless both BOF and EOF are set. For an ADO recordset
-        ' that means no rows, in which case an unfilled record is returned.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' Because of AndAlso, the copy runs only when neither BOF nor EOF is set. Otherwise
+        ' there is no current row, and an unfilled record is returned.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             ' Unlike AddNew, the key Num_pfh is copied here, so a record read with GetInfoData
             ' carries its key.
             objPendenciaFinanceiraHCMInfo.Num_pfh = Me.Num_pfh

@@ -2258,9 +2258,9 @@ Public MustInherit Class _PendenciaFinanceiraHCMPagamento
 	'Retorna as informaes do DataView para o Info
 	Public Function GetInfoData() As PendenciaFinanceiraHCMPagamentoInfo
 		Dim objPendenciaFinanceiraHCMPagamentoInfo As New PendenciaFinanceiraHCMPagamentoInfo
-		' True unless DefaultView is at both BOF and EOF, which is the empty case. In that
-		' case an info with no values set is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' True only when DefaultView is at neither BOF nor EOF, that is, when there is a
+		' current row. Otherwise an info with no values set is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' Num_pfhp and CodForn_pfhp are copied with no null check. The other columns are
 			' copied only when not NULL.
 			objPendenciaFinanceiraHCMPagamentoInfo.Num_pfhp = Me.Num_pfhp

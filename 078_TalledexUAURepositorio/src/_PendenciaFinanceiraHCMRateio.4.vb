@@ -238,9 +238,9 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
         Dim info As PendenciaFinanceiraHCMRateioInfo = New PendenciaFinanceiraHCMRateioInfo()
         With Me
 
-            ' EOF and BOF are both true only when the view holds no rows. In that case no column
-            ' is read and the returned info keeps every default.
-            If Not (.DefaultView.EOF AndAlso .DefaultView.BOF) Then
+            ' EOF or BOF is true when the view has no current row. In that case no column is
+            ' read and the returned info keeps every default.
+            If Not (.DefaultView.EOF OrElse .DefaultView.BOF) Then
                 ' Num_pfhr through CtaFin_pfhr have no null test and are treated as always holding
                 ' a value. Making one of them optional needs an IsColumnNull branch like those
                 ' below.
@@ -415,7 +415,8 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
                 End If
             End If
         End With
-        ' Never returns Nothing. An empty view yields an info object holding only defaults.
+        ' Never returns Nothing. With no current row it yields an info object holding only
+        ' defaults.
         Return info
     End Function
 

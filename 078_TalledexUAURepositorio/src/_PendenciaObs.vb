@@ -925,9 +925,9 @@ Public MustInherit Class _PendenciaObs
     Public Function GetInfoData() As PendenciaObsInfo
 		Dim objPendenciaObsInfo As New PendenciaObsInfo()
 		
-		' Fields are copied unless the cursor is at BOF and EOF at the same time, as with an empty
-		' recordset. In that case the returned object still exists and holds only default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when the cursor is at neither BOF nor EOF, that is, on a current
+		' row. Otherwise the returned object still exists and holds only default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		
 			objPendenciaObsInfo.Num_pdo = Num_pdo
 			

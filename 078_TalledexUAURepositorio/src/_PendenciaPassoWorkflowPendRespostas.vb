@@ -1030,12 +1030,12 @@ Public MustInherit Class _PendenciaPassoWorkflowPendRespostas
 	End Sub
 
 	''' <summary>
-	''' Fields are copied unless the recordset is at both BOF and EOF, which in ADO means it has no
-	''' rows. In that case an Info with default values is returned.
+	''' Fields are copied only when there is a current row, that is, when the recordset is at
+	''' neither BOF nor EOF. Otherwise an Info with default values is returned.
 	''' </summary>
 	Public Function GetInfoData() As PendenciaPassoWorkflowPendRespostasInfo
 		Dim info As New PendenciaPassoWorkflowPendRespostasInfo()
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			info.NumResp_ppwpr = Me.NumResp_ppwpr
 			info.NumVtwf_ppwpr = Me.NumVtwf_ppwpr
 			info.NumPasso_ppwpr = Me.NumPasso_ppwpr

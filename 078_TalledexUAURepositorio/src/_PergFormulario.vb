@@ -1420,10 +1420,10 @@ Public MustInherit Class _PergFormulario
 
         Dim objPergFormularioInfo As New PergFormularioInfo
 
-        ' The row is read unless the view is both BOF and EOF, which ADO reports for an empty
-        ' row set. On an empty set, a new PergFormularioInfo with default field values is
+        ' The row is read only when the view is at neither BOF nor EOF, that is, when there
+        ' is a current row. Otherwise a new PergFormularioInfo with default field values is
         ' returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objPergFormularioInfo.Num_PergForm = Me.Num_PergForm
             objPergFormularioInfo.NumForm_PergForm = Me.NumForm_PergForm

@@ -1244,14 +1244,14 @@ End If
 
 #Region "GetInfoData"
     ''' <summary>
-    ''' Returns an info with no values copied only when the view is at both BOF and EOF, which is
-    ''' the case for an empty set.
+    ''' Returns an info with no values copied when the view is at BOF or EOF, that is, when there
+    ''' is no current row.
     ''' </summary>
     Public Function GetInfoData() As PeriodoSetInfo
 
         Dim objPeriodoSet As New Talledex.UAU.Repositorio.PeriodoSetInfo()
 
-        If MyBase.DefaultView.EOF = False OrElse MyBase.DefaultView.BOF = False Then
+        If MyBase.DefaultView.EOF = False AndAlso MyBase.DefaultView.BOF = False Then
 
         	objPeriodoSet.NumCatSet_Per = NumCatSet_Per
 			objPeriodoSet.Mes_Per = Mes_Per

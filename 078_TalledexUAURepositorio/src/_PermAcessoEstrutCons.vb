@@ -1303,9 +1303,9 @@ Public MustInherit Class _PermAcessoEstrutCons
     Public Function GetInfoData() As PermAcessoEstrutConsInfo
 
         Dim objPermAcessoEstrutConsInfo As New PermAcessoEstrutConsInfo()
-        ' Values are read unless the cursor is at both BOF and EOF, as in an empty rowset. In that
-        ' case the returned object keeps its default values.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' Values are read only when the cursor is at neither BOF nor EOF, that is, on a current
+        ' row. Otherwise the returned object keeps its default values.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objPermAcessoEstrutConsInfo.Usuario_paetc = Me.Usuario_paetc
             objPermAcessoEstrutConsInfo.NumPasta_paetc = Me.NumPasta_paetc

@@ -1845,10 +1845,10 @@ Public MustInherit Class _PersoCap
 		
 		Dim objPersoCapInfo As PersoCapInfo = New PersoCapInfo()
 
-		' The fields are copied unless both BOF and EOF are set. An empty recordset therefore
-		' returns a PersoCapInfo with nothing assigned. NULL columns are left unset on the
-		' returned object.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The fields are copied only when neither BOF nor EOF is set. With no current row it
+		' therefore returns a PersoCapInfo with nothing assigned. NULL columns are left unset
+		' on the returned object.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
                 
 			objPersoCapInfo.Empresa_per = Me.Empresa_per
 			objPersoCapInfo.Cap_per = Me.Cap_per

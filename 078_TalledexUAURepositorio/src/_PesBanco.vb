@@ -1495,14 +1495,14 @@ Public MustInherit Class _PesBanco
     End Sub
 
     ''' <summary>
-    ''' Returns a new, empty info object when the recordset has no rows (EOF and BOF both true).
-    ''' Otherwise the current row is copied.
+    ''' Returns a new, empty info object when the recordset has no current row (EOF or BOF
+    ''' true). Otherwise the current row is copied.
     ''' </summary>
     Public Function GetInfoData() As PesBancoInfo
         Dim objPesBancoInfo As PesBancoInfo
         objPesBancoInfo = New PesBancoInfo
 
-        If Not ((CType(Me.DefaultView, RecordsetClass).EOF = True) AndAlso (CType(Me.DefaultView, RecordsetClass).BOF = True)) Then
+        If Not ((CType(Me.DefaultView, RecordsetClass).EOF = True) OrElse (CType(Me.DefaultView, RecordsetClass).BOF = True)) Then
 
             objPesBancoInfo.Pes_pcb = Me.Pes_pcb
             objPesBancoInfo.Banco_pcb = Me.Banco_pcb

@@ -1466,10 +1466,10 @@ Public MustInherit Class _PesBem
 	Public Function GetInfoData() As PesBemInfo
 		Dim objPesBemInfo As PesBemInfo = New PesBemInfo
 
-		' The only way to get an empty PesBemInfo back is for EOF and BOF to both be true.
-		' Otherwise the current row's key and non-null columns are copied, and null columns
-		' stay unset on the result.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' An empty PesBemInfo comes back when EOF or BOF is true, that is, when there is no
+		' current row. Otherwise the current row's key and non-null columns are copied, and
+		' null columns stay unset on the result.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objPesBemInfo.Cod_pb = Cod_pb
 			objPesBemInfo.Seq_pb = Seq_pb
 			If MyBase.IsColumnNull("Descr_pb") Then

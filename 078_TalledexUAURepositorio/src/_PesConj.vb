@@ -3184,13 +3184,13 @@ Public MustInherit Class _PesConj
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new PesConjInfo. The block is skipped only when the view
-	''' is at both EOF and BOF, that is when it has no rows. In that case the info comes back as
+	''' Copies the current row into a new PesConjInfo. The block is skipped when the view is at
+	''' EOF or BOF, that is when it has no current row. In that case the info comes back as
 	''' PesConjInfo starts.
 	''' </summary>
 	Public Function GetInfoData() As PesConjInfo
 		Dim objPesConjInfo As PesConjInfo = New PesConjInfo()
-		If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)
+		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)
 			objPesConjInfo.Cod_pc = Me.Cod_pc
 			' A NULL column leaves the matching info property as PesConjInfo starts. The
 			' SetColumnNull call acts on this entity, not on the info.

@@ -859,9 +859,9 @@ Public MustInherit Class _PesEndereco
 	
 		Dim objPesEnderecoInfo As PesEnderecoInfo = New PesEnderecoInfo()
 		
-		' The values are copied when the cursor is not past both ends. On an empty recordset
-		' both EOF and BOF are true, and a new, unfilled Info object is returned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then				
+		' The values are copied only when the cursor is past neither end. With no current
+		' row, EOF or BOF is true, and a new, unfilled Info object is returned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then				
 			
 				' The key columns are copied without a null check, unlike the other columns.
 				objPesEnderecoInfo.CodPes_pend = Me.CodPes_pend

@@ -331,12 +331,12 @@ Partial Public MustInherit Class _PesFis
 
     Public Function GetInfoData() As PesFisInfo
 
-        ' Builds a fresh data object from the current row. When the record set is both at BOF and
-        ' at EOF, meaning it has no rows, no field is read and the object is returned as newly
-        ' created.
+        ' Builds a fresh data object from the current row. When the record set is at BOF or at
+        ' EOF, meaning it has no current row, no field is read and the object is returned as
+        ' newly created.
         Dim objPesFisInfo As New PesFisInfo
 
-        If Me.DefaultView.EOF = False OrElse _
+        If Me.DefaultView.EOF = False AndAlso _
                 Me.DefaultView.BOF = False Then
 
             ' The key is read without a null check, like Cod_pf in AddNew.
@@ -536,8 +536,8 @@ Partial Public MustInherit Class _PesFis
 
         End If
 
-        ' This is never Nothing: on an empty record set the caller still gets an object, just with
-        ' no fields read from a row.
+        ' This is never Nothing: with no current row the caller still gets an object, just with no
+        ' fields read from a row.
         Return objPesFisInfo
 
     End Function

@@ -1254,9 +1254,9 @@ Public MustInherit Class _PesFisDeficiencia
 
 			Dim objPesFisDeficienciaInfo As New PesFisDeficienciaInfo()
 
-			' Only a row set that is both EOF and BOF, that is an empty one, returns an info
+			' A row set at EOF or BOF, that is one with no current row, returns an info
 			' object with no fields set.
-			If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+			If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
 	
 				objPesFisDeficienciaInfo.Codigo_PesDef = Me.Codigo_PesDef

@@ -1385,10 +1385,10 @@ Public MustInherit Class _PesFiscal
 
 	Public Function GetInfoData() As PesFiscalInfo
 		Dim entity As New PesFiscalInfo
-		' This is false only when the view is both BOF and EOF, i.e. an empty recordset. In that
-		' case the returned info keeps all default values, such as CodPes_pfis 0 and every flag
-		' False.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' This is false when the view is at BOF or EOF, i.e. when there is no current row. In
+		' that case the returned info keeps all default values, such as CodPes_pfis 0 and every
+		' flag False.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			entity.[CodPes_pfis] = Me.[CodPes_pfis]
 			entity.[ReterPIS_pfis] = Me.[ReterPIS_pfis]

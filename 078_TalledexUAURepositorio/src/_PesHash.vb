@@ -1291,9 +1291,9 @@ Public MustInherit Class _PesHash
 	Public Function GetInfoData() As PesHashInfo
 		Dim objPesHashInfo as PesHashInfo = new PesHashInfo()
 		
-		' Fields are copied when the cursor is not at both ends at once. Otherwise the returned
+		' Fields are copied only when the cursor is at neither end. Otherwise the returned
 		' object keeps its defaults.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objPesHashInfo.Cod_PHash = Me.Cod_PHash
 			objPesHashInfo.TabOrigem_PHash = Me.TabOrigem_PHash
 			objPesHashInfo.Campo_PHash = Me.Campo_PHash

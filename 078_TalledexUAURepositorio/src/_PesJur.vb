@@ -1408,9 +1408,9 @@ Public MustInherit Class _PesJur
 
             Dim BusinessInfo As New PesJurInfo
 
-            ' EOF and BOF are both true only for an empty recordset. In that case a new PesJurInfo
-            ' with its initial values is returned.
-            If CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF Then
+            ' EOF or BOF is true when there is no current row. In that case a new PesJurInfo with
+            ' its initial values is returned.
+            If CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF Then
                 Return BusinessInfo
             Else
 

@@ -564,10 +564,9 @@ Public MustInherit Class _PesLogAudit
 
     Public Function GetInfoData() As PesLogAuditInfo
         Dim objInfo As New PesLogAuditInfo()
-        ' The guard fails only when EOF and BOF are both true, which means an empty recordset. In
-        ' that case an empty info object is returned. In every other case the current row is
-        ' copied.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The guard fails when EOF or BOF is true, which means there is no current row. In that
+        ' case an empty info object is returned. When there is a current row it is copied.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Cod_PLog = Me.Cod_PLog
             objInfo.Origem_PLog = Me.Origem_PLog
             objInfo.UsrCad_PLog = Me.UsrCad_PLog

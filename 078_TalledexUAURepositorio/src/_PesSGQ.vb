@@ -1385,9 +1385,9 @@ Public MustInherit Class _PesSGQ
 		
         Public Function GetInfoData() As PesSGQInfo
             Dim objPesSGQInfo As New PesSGQInfo
-            ' EOF together with BOF means an empty view. In that case a blank info is returned
-            ' rather than reading a current row that does not exist.
-            If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+            ' EOF or BOF means there is no current row. In that case a blank info is returned
+            ' rather than reading a row that does not exist.
+            If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
                 objPesSGQInfo.CodPessoas_pes = Me.CodPessoas_pes
 				' A null QualiFor_pes or Audi_pes is not copied, so the info keeps whatever it
 				' held when it was created.

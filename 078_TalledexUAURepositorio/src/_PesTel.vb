@@ -1324,9 +1324,9 @@ Public MustInherit Class _PesTel
     Public Function GetInfoData() As PesTelInfo
         
         Dim objPesTelInfo As New PesTelInfo()
-        ' An info object with no values set is returned only when the recordset is at both BOF and
-        ' EOF.
-        If (Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)) Then
+        ' An info object with no values set is returned when the recordset is at BOF or EOF, that
+        ' is, when there is no current row.
+        If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
             
 			objPesTelInfo.Pes_tel = Me.Pes_tel
 			

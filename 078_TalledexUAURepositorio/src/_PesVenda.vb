@@ -670,12 +670,12 @@ Public MustInherit Class _PesVenda
 	End Sub
 
 	''' <summary>
-	''' A view that is both at BOF and at EOF holds no rows, so a fresh, unfilled PesVendaInfo is
+	''' A view at BOF or at EOF has no current row, so a fresh, unfilled PesVendaInfo is
 	''' returned. Otherwise the fields are read from the current row.
 	''' </summary>
 	Public Function GetInfoData() As PesVendaInfo
 		Dim objPesVendaInfo As New PesVendaInfo()
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objPesVendaInfo.CodPes_pven = Me.CodPes_pven
 			objPesVendaInfo.RecebeBoletoCorreio_pven = Me.RecebeBoletoCorreio_pven
 			objPesVendaInfo.RecebeBoletoEmail_pven = Me.RecebeBoletoEmail_pven

@@ -473,9 +473,10 @@ Partial Public Class _PessoaChavePix
 	Public Function GetInfoData() As PessoaChavePixInfo
 	
 		Dim objPessoaChavePixInfo As New PessoaChavePixInfo()
-		' Fields are copied unless the view is at both EOF and BOF, which is the empty case. An
-		' empty view returns an info object with default values, Num_pespix zero.
-		If  Not Me.DefaultView.EOF  OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when the view is at neither EOF nor BOF, that is, when there
+		' is a current row. Otherwise an info object with default values is returned,
+		' Num_pespix zero.
+		If  Not Me.DefaultView.EOF  AndAlso Not Me.DefaultView.BOF Then
 					
 			objPessoaChavePixInfo.Num_pespix =Me.Num_pespix
 			objPessoaChavePixInfo.CodPes_pespix =Me.CodPes_pespix

@@ -338,7 +338,7 @@ Public MustInherit Class _PessoaServicoFiscal
         Dim objInfo As New PessoaServicoFiscalInfo
         'EOF - Nenhum Registro foi encontrado na Consulta (Me.RowCount = 0)
         'BOF - Posição Fixa Inválida (Campo nulo / vazio)
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.NumCsf_psf = Me.NumCsf_psf
             objInfo.CodPes_psf = Me.CodPes_psf
         End If

@@ -3843,15 +3843,15 @@ Public MustInherit Class _Pessoas
 
 
     ''' <summary>
-    ''' Copies the current row into a new PessoasInfo. Data is read unless the view is at both
-    ''' BOF and EOF, which is the empty case. In that case the object comes back with nothing
-    ''' assigned.
+    ''' Copies the current row into a new PessoasInfo. Data is read only when the view is at
+    ''' neither BOF nor EOF, that is, when there is a current row. Otherwise the object comes
+    ''' back with nothing assigned.
     ''' </summary>
     Public Function GetInfoData() As Repositorio.PessoasInfo
         Dim objPessoasInfo As New PessoasInfo
 
-        ' The condition fails only when BOF and EOF are both true.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition fails when BOF or EOF is true.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' The key, AtInat_pes and the two Boolean columns are copied without a null check.
             ' Every other column is copied only when it is not NULL.

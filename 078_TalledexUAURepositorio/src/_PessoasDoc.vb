@@ -1878,9 +1878,10 @@ Public MustInherit Class _PessoasDoc
 
 		Dim objPessoasDocInfo As PessoasDocInfo = New PessoasDocInfo()
 
-		' Fields are read whenever the view is not at both BOF and EOF. An empty view
-		' therefore returns an info object with every property at its default.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Fields are read only when the view is at neither BOF nor EOF. With no
+		' current row it therefore returns an info object with every property at its
+		' default.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objPessoasDocInfo.CodPes_Doc = Me.CodPes_Doc
 			objPessoasDocInfo.Tipo_Doc = Me.Tipo_Doc
 			objPessoasDocInfo.Registro_Doc = Me.Registro_Doc

@@ -2003,14 +2003,14 @@ Public MustInherit Class _PessoasRNE
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is empty (EOF and BOF
-    ''' together), the object comes back with no fields set.
+    ''' Copies the current row into a new info object. When the view has no current row
+    ''' (EOF or BOF), the object comes back with no fields set.
     ''' </summary>
     Public Function GetInfoData() As PessoasRNEInfo
 
         Dim objInfo As New PessoasRNEInfo()
 
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
         
             ' The key is copied without a null check, as in AddNew.
             objInfo.CodPes_Rne = Me.CodPes_Rne

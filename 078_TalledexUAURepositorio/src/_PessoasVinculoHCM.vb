@@ -1333,9 +1333,9 @@ Public MustInherit Class _PessoasVinculoHCM
     Public Function GetInfoData() As PessoasVinculoHCMInfo
 
         Dim objPessoasVinculoHCM As New PessoasVinculoHCMInfo()
-        ' This condition is false only when the view is at both BOF and EOF, which is the
-        ' empty-recordset case. The returned object then keeps all its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This condition is false when the view is at BOF or EOF, that is, when there is
+        ' no current row. The returned object then keeps all its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPessoasVinculoHCM.Num_pvh = Me.Num_pvh
             objPessoasVinculoHCM.CodPes_pvh = Me.CodPes_pvh
             objPessoasVinculoHCM.EmpresaHCM_pvh = Me.EmpresaHCM_pvh

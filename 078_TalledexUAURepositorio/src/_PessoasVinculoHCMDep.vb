@@ -1083,9 +1083,9 @@ Public MustInherit Class _PessoasVinculoHCMDep
     Public Function GetInfoData() As PessoasVinculoHCMDepInfo
         Dim objPessoasVinculoHCMDepInfo As New PessoasVinculoHCMDepInfo()
 
-        ' The info keeps its default values only when the view is at BOF and EOF at once, as with
-        ' an empty recordset.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The info keeps its default values when the view is at BOF or EOF, that is, when there
+        ' is no current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objPessoasVinculoHCMDepInfo.Num_pvhd = Num_pvhd
             objPessoasVinculoHCMDepInfo.NumPvh_pvhd = NumPvh_pvhd

@@ -571,10 +571,10 @@ Public MustInherit Class _PixApiCob
 
     Public Function GetInfoData() As PixApiCobInfo
         Dim info As New PixApiCobInfo()
-        ' The fields are copied unless the view is both EOF and BOF, which is how an ADO
-        ' recordset reports having no rows. In that case the info comes back with its default
+        ' The fields are copied only when the view is at neither EOF nor BOF, that is, when
+        ' the ADO recordset has a current row. Otherwise the info comes back with its default
         ' values.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             info.Id_Pac = Me.Id_Pac
             info.NumBanco_Pac = Me.NumBanco_Pac
             info.MetodoREST_Pac = Me.MetodoREST_Pac

@@ -2956,11 +2956,10 @@ Public MustInherit Class _PixParametroCob
 	''' </summary>
 	Public Function GetInfoData() As PixParametroCobInfo
 		Dim objPixParametroCobInfo As New PixParametroCobInfo()
-		' This test is false only when EOF and BOF are both true, which is the empty-recordset
-		' case, and then a fresh Info with default values is returned. When only one of them is
-		' true, such as a cursor moved past the last row of a non-empty set, the block still runs
-		' and reads from the current position.
-		If Not (Me.DefaultView().EOF) OrElse Not (Me.DefaultView().BOF) Then
+		' This test is false when EOF or BOF is true, that is, when there is no current row, and
+		' then a fresh Info with default values is returned. That includes a cursor moved past
+		' the last row of a non-empty set.
+		If Not (Me.DefaultView().EOF) AndAlso Not (Me.DefaultView().BOF) Then
 
 			' The key, Ambiente_Ppc, Banco_Ppc and Conta_Ppc are copied without a NULL check,
 			' unlike the columns that follow.

@@ -950,9 +950,9 @@ Public MustInherit Class _PixStatusCob
 
        Public Function GetInfoData() As PixStatusCobInfo
            Dim objPixStatusCobAux As New PixStatusCobInfo
-           ' When EOF and BOF are both true there is no current row, and an object holding only
+           ' When EOF or BOF is true there is no current row, and an object holding only
            ' default values is returned.
-           If (Me.DefaultView.EOF And Me.DefaultView.BOF) = False Then
+           If (Me.DefaultView.EOF Or Me.DefaultView.BOF) = False Then
                objPixStatusCobAux.Id_Pixsc = CType(Me.Id_Pixsc, Int16)
                objPixStatusCobAux.Descricao_Pixsc = CType(Me.Descricao_Pixsc, String)
                objPixStatusCobAux.StatusBacen_Pixsc = CType(Me.StatusBacen_Pixsc, String)

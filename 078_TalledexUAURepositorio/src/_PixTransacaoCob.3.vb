@@ -210,8 +210,8 @@ Partial Public MustInherit Class _PixTransacaoCob
 
     ''' <summary>
     ''' Copies the current row of the loaded view into a new PixTransacaoCobInfo. The check is
-    ''' false only when the view is at both BOF and EOF, which is the empty case; then an Info
-    ''' with no fields set is returned rather than an error.
+    ''' false when the view is at BOF or EOF, that is, when there is no current row; then an
+    ''' Info with no fields set is returned rather than an error.
     ''' </summary>
     Public Function GetInfoData() As PixTransacaoCobInfo
         Dim _PixTransacaoCobInfo As New PixTransacaoCobInfo
@@ -219,7 +219,7 @@ Partial Public MustInherit Class _PixTransacaoCob
         ' PixTransacaoCobColumnNames returns, so renaming a column means changing both places.
         ' For a null column the Info field is left unassigned, so callers must check
         ' IsColumnNull on the Info rather than read the property.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             _PixTransacaoCobInfo.Id_Ptc = Me.Id_Ptc
             _PixTransacaoCobInfo.Txid_Ptc = Me.Txid_Ptc
             _PixTransacaoCobInfo.NumRevisao_Ptc = Me.NumRevisao_Ptc

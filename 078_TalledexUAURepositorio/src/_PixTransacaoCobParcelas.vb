@@ -766,9 +766,9 @@ Public MustInherit Class _PixTransacaoCobParcelas
 
 		Dim objPixTransacaoCobParcelasInfo As PixTransacaoCobParcelasInfo = New PixTransacaoCobParcelasInfo
 
-		' The row is copied unless the recordset is at BOF and EOF together, which is the empty
-		' case. With no rows, the caller gets a new, unfilled info.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The row is copied only when the recordset is at neither BOF nor EOF, that is, when
+		' there is a current row. Otherwise the caller gets a new, unfilled info.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objPixTransacaoCobParcelasInfo.Id_ptcp = Me.Id_ptcp
 			objPixTransacaoCobParcelasInfo.Id_Ptc = Me.Id_Ptc
 			objPixTransacaoCobParcelasInfo.Obra_Ptcp = Me.Obra_Ptcp

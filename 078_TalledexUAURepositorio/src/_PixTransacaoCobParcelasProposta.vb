@@ -735,9 +735,9 @@ Public MustInherit Class _PixTransacaoCobParcelasProposta
 
 	Public Function GetInfoData() As PixTransacaoCobParcelasPropostaInfo
 		Dim objInfo As PixTransacaoCobParcelasPropostaInfo = New PixTransacaoCobParcelasPropostaInfo()
-		' An empty Info is returned only when the cursor is at both EOF and BOF, which is an
-		' empty recordset. If either flag is clear, the current row's values are copied.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' An empty Info is returned when the cursor is at EOF or BOF, that is, when there is
+		' no current row. If both flags are clear, the current row's values are copied.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Id_Ptcpp = Me.Id_Ptcpp
 			objInfo.IdPtc_Ptcpp = Me.IdPtc_Ptcpp
 			objInfo.NumProp_Ptcpp = Me.NumProp_Ptcpp

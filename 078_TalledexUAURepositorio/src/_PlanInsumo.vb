@@ -1765,9 +1765,9 @@ Public MustInherit Class _PlanInsumo
     Public Function GetInfoData() As PlanInsumoInfo
         Dim objPlanInsumoInfo As PlanInsumoInfo = New PlanInsumoInfo()
 
-        ' Values are copied unless the cursor is at both BOF and EOF, which is the
-        ' empty-recordset case. An empty set returns an info object with default values.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' Values are copied only when the cursor is at neither BOF nor EOF, that is, on
+        ' a current row. Otherwise an info object with default values is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objPlanInsumoInfo.Empresa_pi = Me.Empresa_pi
             objPlanInsumoInfo.Item_pi = Me.Item_pi

@@ -1185,9 +1185,9 @@ Public MustInherit Class _PlanInsumoPadrao
 
 		Dim objPlanInsumoPadraoInfo As New PlanInsumoPadraoInfo
 
-		' Fields are copied unless BOF and EOF are both true, meaning there is no row. In that
-		' case an empty Info is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when neither BOF nor EOF is true, that is, when there is a
+		' current row. Otherwise an empty Info is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objPlanInsumoPadraoInfo.CodIns_pi = Me.CodIns_pi
 			objPlanInsumoPadraoInfo.NumPlt_pi = Me.NumPlt_pi
 			objPlanInsumoPadraoInfo.NumPpl_pi = Me.NumPpl_pi

@@ -2708,14 +2708,14 @@ Private Class MyFields
 
 
     ''' <summary>
-    ''' The info object stays at its defaults only when the view is both BOF and EOF, which is the
-    ''' case with no rows. NULL optional columns are not copied, so the info keeps its own default
+    ''' The info object stays at its defaults when the view is at BOF or EOF, that is, when there
+    ''' is no current row. NULL optional columns are not copied, so the info keeps its own default
     ''' for them. Num_ppl, Prod_ppl, Contrato_ppl, Item_ppl, ProdutoRateioPadrao_ppl and AtInat_ppl
     ''' are always copied.
     ''' </summary>
     Public Function GetInfoData() As PlanProdPadraoInfo
  		Dim objInfo As PlanProdPadraoInfo = new PlanProdPadraoInfo
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objInfo.Num_ppl = Num_ppl
 			objInfo.Prod_ppl = Prod_ppl
 			objInfo.Contrato_ppl = Contrato_ppl

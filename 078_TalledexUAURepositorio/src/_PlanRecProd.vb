@@ -2224,9 +2224,9 @@ End Sub
 Public Function GetInfoData() As PlanRecProdInfo
 Dim objPlanRecProdInfo As New PlanRecProdInfo()
 With objPlanRecProdInfo
-' An empty view, which is both BOF and EOF, returns a default-valued info without
-' reading any column.
-If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+' A view with no current row, at BOF or EOF, returns a default-valued info
+' without reading any column.
+If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 .Empresa_pr = Me.Empresa_pr
 .Obra_pr = Me.Obra_pr
 .Mes_pr = Me.Mes_pr

@@ -1462,9 +1462,9 @@ Public MustInherit Class _PlanServ
 
         Dim informacao As PlanServInfo = New PlanServInfo()
 
-        ' A recordset that is both EOF and BOF is empty. In that case an info with default
+        ' A recordset at EOF or BOF has no current row. In that case an info with default
         ' values is returned, not an error.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
 
             informacao.Empresa_pls = Empresa_pls
             informacao.Obra_pls = Obra_pls

@@ -3193,9 +3193,9 @@ Public MustInherit Class _PlanTotal
         Dim objEmp As PlanTotalInfo
 
         objEmp = New PlanTotalInfo()
-        ' The body runs unless the view is at both BOF and EOF, which is true only for an empty
-        ' set. On an empty set the returned object holds only PlanTotalInfo defaults.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The body runs only when the view is at neither BOF nor EOF, that is, when there is a
+        ' current row. Otherwise the returned object holds only PlanTotalInfo defaults.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             objEmp.Empresa_plt = Me.Empresa_plt
             objEmp.Obra_plt = Me.Obra_plt
             objEmp.Item_plt = Me.Item_plt

@@ -990,15 +990,14 @@ Public MustInherit Class _PlanVenProd
     End Sub
 
     ''' <summary>
-    ''' Returns the current row as a new PlanVenProdInfo. When the recordset is empty, the
+    ''' Returns the current row as a new PlanVenProdInfo. When there is no current row, the
     ''' returned info holds only its defaults. Key columns, UsrCad_pv and DataCad_pv are always
     ''' copied. A null optional column is not copied, so info keeps its own default for it.
     ''' </summary>
     Public Function GetInfoData() As PlanVenProdInfo
         Dim info As New PlanVenProdInfo
-        ' This test is false only when EOF and BOF are both true, which is the empty-recordset
-        ' case.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' This test is false when EOF or BOF is true, that is, when there is no current row.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             info.Empresa_pv = Me.Empresa_pv
             info.Obra_pv = Me.Obra_pv
             info.Mes_pv = Me.Mes_pv

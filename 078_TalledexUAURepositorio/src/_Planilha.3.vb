@@ -303,14 +303,14 @@ Partial Public MustInherit Class _Planilha
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new detached PlanilhaInfo. The condition fails only when
-	''' EOF and BOF are both true, which in ADO means no rows; the object is then returned with
-	''' its defaults. Null columns are skipped, so the matching fields keep their defaults.
+	''' Copies the current row into a new detached PlanilhaInfo. The condition fails when EOF
+	''' or BOF is true, which in ADO means no current row; the object is then returned with its
+	''' defaults. Null columns are skipped, so the matching fields keep their defaults.
 	''' </summary>
 	Public Function GetInfoData() As PlanilhaInfo
 		Dim objPlanilhaInfo As New PlanilhaInfo
 
-		If Me.DefaultView.EOF = False Or Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False And Me.DefaultView.BOF = False Then
 
 			objPlanilhaInfo.Empresa_pla = Me.Empresa_pla
 			objPlanilhaInfo.Obra_pla = Me.Obra_pla

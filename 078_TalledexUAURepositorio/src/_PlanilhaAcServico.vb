@@ -797,13 +797,13 @@ Public MustInherit Class _PlanilhaAcServico
 
 #Region "GetInfoData()"
     ''' <summary>
-    ''' Copies the current row into a new info object. The copy is skipped only when the view is at
-    ''' BOF and EOF together, as in an empty view, and then an info with every field unset is
+    ''' Copies the current row into a new info object. The copy is skipped when the view is at BOF
+    ''' or EOF, so that there is no current row, and then an info with every field unset is
     ''' returned.
     ''' </summary>
     Public Function GetInfoData() As PlanilhaAcServicoInfo
         Dim objPlanilhaAcServicoInfo As New PlanilhaAcServicoInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objPlanilhaAcServicoInfo.Empresa_pas = Empresa_pas
             objPlanilhaAcServicoInfo.Obra_pas = Obra_pas

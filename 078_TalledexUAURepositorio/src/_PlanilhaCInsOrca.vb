@@ -1315,9 +1315,9 @@ Public MustInherit Class _PlanilhaCInsOrca
     	Public Function GetInfoData() As PlanilhaCInsOrcaInfo
     		
     		Dim objPlanilhaCInsOrcaInfo As new PlanilhaCInsOrcaInfo()
-    		' A row is copied only when the view is positioned somewhere. With neither condition
-    		' true, an empty info object is returned.
-    		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+    		' A row is copied only when the view is positioned on a row, at neither EOF nor BOF.
+    		' Otherwise an empty info object is returned.
+    		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
     		
                 objPlanilhaCInsOrcaInfo.Empresa_PlaCIo = Me.Empresa_PlaCIo
                 objPlanilhaCInsOrcaInfo.Obra_PlaCIo = Me.Obra_PlaCIo

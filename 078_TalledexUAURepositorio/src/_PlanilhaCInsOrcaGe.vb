@@ -1487,9 +1487,9 @@ Public MustInherit Class _PlanilhaCInsOrcaGe
 
     Public Overloads Function GetInfoData() As PlanilhaCInsOrcaGeInfo
         Dim objPlanilhaCInsOrcaGeInfo As PlanilhaCInsOrcaGeInfo = New PlanilhaCInsOrcaGeInfo
-        ' Fields are copied unless the set is empty. Only when both EOF and BOF hold is the info
+        ' Fields are copied only when there is a current row. When EOF or BOF holds, the info is
         ' returned with its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPlanilhaCInsOrcaGeInfo.Empresa_PlaCIO = Me.Empresa_PlaCIO
             objPlanilhaCInsOrcaGeInfo.Obra_PlaCIO = Me.Obra_PlaCIO
             objPlanilhaCInsOrcaGeInfo.NumOrca_PlaCIO = Me.NumOrca_PlaCIO

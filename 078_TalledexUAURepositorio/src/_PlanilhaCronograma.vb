@@ -1446,9 +1446,9 @@ Public MustInherit Class _PlanilhaCronograma
 #Region " Retorna um objeto com todos os dados da tabela  "
     Public Function GetInfoData() As PlanilhaCronogramaInfo
         Dim obj As New PlanilhaCronogramaInfo()
-        ' Fields are copied unless EOF and BOF are both true, which means there are no rows. With
-        ' no rows, the caller gets a new, unfilled PlanilhaCronogramaInfo.
-        If (Not me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' Fields are copied only when neither EOF nor BOF is true, that is, when there is a
+        ' current row. Otherwise the caller gets a new, unfilled PlanilhaCronogramaInfo.
+        If (Not me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			obj.Empresa_plm = me.Empresa_plm
 			obj.Obra_plm = me.Obra_plm
 			obj.NumOrca_plm = me.NumOrca_plm

@@ -279,12 +279,12 @@ Partial Public MustInherit Class _PlanilhaGe
     End Sub
 
     ''' <summary>
-    ''' This copies the current row into a new PlanilhaGeInfo. When the view is at both EOF and BOF,
-    ''' as on an empty view, the object comes back with no fields set.
+    ''' This copies the current row into a new PlanilhaGeInfo. When the view is at EOF or BOF, so
+    ''' that there is no current row, the object comes back with no fields set.
     ''' </summary>
     Public Function GetInfoData() As PlanilhaGeInfo
         Dim objPlanilhaGeInfo As New PlanilhaGeInfo
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objPlanilhaGeInfo.Empresa_pla = Me.Empresa_pla
             objPlanilhaGeInfo.Obra_pla = Me.Obra_pla
             objPlanilhaGeInfo.NumOrca_pla = Me.NumOrca_pla

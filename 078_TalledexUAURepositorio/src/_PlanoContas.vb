@@ -922,13 +922,13 @@ End Try
     End Sub
     
     ''' <summary>
-    ''' Copies the current row into a new info object. The copy is skipped only when Eof and Bof
-    ''' are both true, which is the empty-set case; then a blank info object is returned.
+    ''' Copies the current row into a new info object. The copy is skipped when Eof or Bof is
+    ''' true, that is, when there is no current row; then a blank info object is returned.
     ''' Nullable columns that are null in the row are left unset in the result.
     ''' </summary>
     Public Function GetInfoData() As PlanoContasInfo
         Dim objPlanoContasInfo As PlanoContasInfo = New PlanoContasInfo()
-        If Not Me.DefaultView.Eof OrElse Not Me.DefaultView.Bof Then
+        If Not Me.DefaultView.Eof AndAlso Not Me.DefaultView.Bof Then
             objPlanoContasInfo.NumMsc_plc = NumMsc_plc
             objPlanoContasInfo.Conta_plc = Conta_plc
             If IsColumnNull("ResCnt_plc") Then

@@ -1115,9 +1115,9 @@ Public MustInherit Class _PlanoContasProxAno
 	Public Function GetInfoData() As PlanoContasProxAnoInfo 
 		Dim objPlanoContasProxAnoInfo As New PlanoContasProxAnoInfo() 
 
-		' The test is false only when the view is at both BOF and EOF. In that case an empty
-		' info object is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The test is false when the view is at BOF or EOF, that is, when there is no
+		' current row. In that case an empty info object is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objPlanoContasProxAnoInfo.Ano_ppa = Ano_ppa
 			objPlanoContasProxAnoInfo.NumMsc_ppa = NumMsc_ppa
 			objPlanoContasProxAnoInfo.ContaPlc_ppa = ContaPlc_ppa

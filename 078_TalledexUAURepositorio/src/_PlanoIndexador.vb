@@ -1250,9 +1250,9 @@ Public MustInherit Class _PlanoIndexador
 	''' <remarks></remarks>
 	Public Function GetInfoData() As PlanoIndexadorInfo
 		Dim objPlanoIndexadorInfo As PlanoIndexadorInfo = New PlanoIndexadorInfo
-		' An empty view has EOF and BOF both set. In that case an Info with default field
-		' values is returned instead of reading a row.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' A view with no current row has EOF or BOF set. In that case an Info with
+		' default field values is returned instead of reading a row.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objPlanoIndexadorInfo.Empresa_pidx = Me.Empresa_pidx
 			objPlanoIndexadorInfo.NumVen_pidx = Me.NumVen_pidx
 			objPlanoIndexadorInfo.ObraVen_pidx = Me.ObraVen_pidx

@@ -1435,10 +1435,10 @@ Public MustInherit Class _PlanoIndexadorHist
 		' The object is created before the cursor check, so this never returns Nothing.
 		Dim objPlanoIndexadorHistInfo As New PlanoIndexadorHistInfo
 
-		' The fields are copied unless the view is at both BOF and EOF, which in ADO means it
-		' holds no rows. With no rows the caller gets a PlanoIndexadorHistInfo whose fields
-		' were never set.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The fields are copied only when there is a current row, that is, when the view is
+		' at neither BOF nor EOF. Otherwise the caller gets a PlanoIndexadorHistInfo whose
+		' fields were never set.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objPlanoIndexadorHistInfo.ObraVen_pidxh = Me.ObraVen_pidxh
 			objPlanoIndexadorHistInfo.Empresa_pidxh = Me.Empresa_pidxh
 			objPlanoIndexadorHistInfo.NumVen_pidxh = Me.NumVen_pidxh

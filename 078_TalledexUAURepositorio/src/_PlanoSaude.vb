@@ -1597,7 +1597,7 @@ Public MustInherit Class _PlanoSaude
     Public Function GetInfoData() As PlanoSaudeInfo
         Dim objPlanoSaudeInfo As PlanoSaudeInfo = New PlanoSaudeInfo()
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objPlanoSaudeInfo.Cod_pls = Me.Cod_pls
             objPlanoSaudeInfo.CodPes_pls = Me.CodPes_pls
             objPlanoSaudeInfo.Descricao_pls = Me.Descricao_pls

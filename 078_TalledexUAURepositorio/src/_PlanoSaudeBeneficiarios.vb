@@ -2384,9 +2384,9 @@ Public MustInherit Class _PlanoSaudeBeneficiarios
 
            Dim PlanoSaudeBeneficiariosInfoReturn As New PlanoSaudeBeneficiariosInfo()
 
-           ' This is true unless BOF and EOF are both set, which ADO reports when there is no row
-           ' at all. In that case the info is returned with every field at its default.
-           If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+           ' This is true only when neither BOF nor EOF is set; ADO sets one of them when there
+           ' is no current row. Otherwise the info is returned with every field at its default.
+           If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
                PlanoSaudeBeneficiariosInfoReturn.CodPlano_psb = Me.CodPlano_psb
                ' When a nullable column is null, the matching field of the returned info is not

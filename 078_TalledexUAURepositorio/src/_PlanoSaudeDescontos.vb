@@ -3088,9 +3088,9 @@ Public MustInherit Class _PlanoSaudeDescontos
     Public Function GetInfoData() As PlanoSaudeDescontosInfo
         Dim objPlanoSaudeDescontosInfo As PlanoSaudeDescontosInfo = New PlanoSaudeDescontosInfo
 
-        ' This condition is false only when BOF and EOF are both true, which is the state of an
-        ' empty recordset. In that case the returned info is blank.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This condition is false when BOF or EOF is true, that is, when there is no current
+        ' row. In that case the returned info is blank.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPlanoSaudeDescontosInfo.CodPlano_psd = Me.CodPlano_psd
             ' For a NULL column the matching info property is not assigned and keeps whatever the
             ' new info object starts with.

@@ -827,9 +827,9 @@ Public MustInherit Class _PlanoSaudeEmpresa
     ' --> Início Método Anterior
     Public Function GetInfoData() As PlanoSaudeEmpresaInfo
         Dim objPlanoSaudeEmpresaInfo As PlanoSaudeEmpresaInfo = New PlanoSaudeEmpresaInfo()
-        ' This test is false only when EOF and BOF are both true, which means an empty recordset.
-        ' In that case an info object with no values set is returned.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' This test is false when EOF or BOF is true, that is, when there is no current row. In
+        ' that case an info object with no values set is returned.
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
             objPlanoSaudeEmpresaInfo.Codpls_PlsEmp = Me.Codpls_PlsEmp
             objPlanoSaudeEmpresaInfo.NumSeq_PlsEmp = Me.NumSeq_PlsEmp
             objPlanoSaudeEmpresaInfo.CodEmp_PlsEmp = Me.CodEmp_PlsEmp

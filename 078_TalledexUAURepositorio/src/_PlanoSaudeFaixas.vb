@@ -1181,13 +1181,13 @@ Public MustInherit Class _PlanoSaudeFaixas
 
     ''' <summary>
     ''' Copies the current row into a new info object, so the cursor position decides which row is
-    ''' returned. When the view is empty (both BOF and EOF), the object comes back with no fields
-    ''' set. A null FaixaTermino_psf is left unset in the result.
+    ''' returned. When the view has no current row (BOF or EOF), the object comes back with no
+    ''' fields set. A null FaixaTermino_psf is left unset in the result.
     ''' </summary>
     Public Function GetInfoData() As PlanoSaudeFaixasInfo
 		Dim objPlanoSaudeFaixasInfo As New PlanoSaudeFaixasInfo()
 
-        If Me.DefaultView.EOF And Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF Or Me.DefaultView.BOF Then
         Else
 	        
 	        

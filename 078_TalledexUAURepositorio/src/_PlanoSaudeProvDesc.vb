@@ -1056,15 +1056,15 @@ Public MustInherit Class _PlanoSaudeProvDesc
 	End Sub
 
 	''' <summary>
-	''' When BOF and EOF are both true the recordset is empty, and a fresh info with default
+	''' When BOF or EOF is true there is no current row, and a fresh info with default
 	''' values is returned. Otherwise the values come from the current row. A null
 	''' CodProvDescFer_PlsPd is not copied, so the info keeps its default for that field.
 	''' </summary>
 	Public Function GetInfoData() As PlanoSaudeProvDescInfo
 		Dim objInfo As PlanoSaudeProvDescInfo = New PlanoSaudeProvDescInfo
 	
-		If Me.DefaultView.EOF And Me.DefaultView.BOF Then
-			'Retorna uma info vazia caso não exista registros no RS
+		If Me.DefaultView.EOF Or Me.DefaultView.BOF Then
+			'Retorna uma info vazia caso não exista registro corrente no RS
 		Else
 			objInfo.NumEvento_PlsPd = Me.NumEvento_PlsPd
 			objInfo.CodPls_PlsPd = Me.CodPls_PlsPd

@@ -1197,9 +1197,9 @@ Public MustInherit Class _PlanoSaudeTabelas
 
         Dim InfoData As PlanoSaudeTabelasInfo = New PlanoSaudeTabelasInfo
 
-        ' The fields are copied only when the view is not at both BOF and EOF. With no rows, the
-        ' returned object keeps its default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' The fields are copied only when the view is at neither BOF nor EOF. With no current
+        ' row, the returned object keeps its default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             
             InfoData.CodPlano_pst = CodPlano_pst
             

@@ -861,9 +861,9 @@ Public MustInherit Class _PlanoSaudeTransferencia
     Public Function GetInfoData() As PlanoSaudeTransferenciaInfo
         Dim objPlanoSaudeTransferenciaInfo As PlanoSaudeTransferenciaInfo = New PlanoSaudeTransferenciaInfo()
 
-		' Fields are copied unless the recordset is at both BOF and EOF, which is the empty case.
-		' In that case an info object with default values is returned.
-		If Not DirectCast(Me.DefaultView, RecordsetClass).EOF OrElse Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
+		' Fields are copied only when there is a current row, that is, when the recordset is at
+		' neither BOF nor EOF. Otherwise an info object with default values is returned.
+		If Not DirectCast(Me.DefaultView, RecordsetClass).EOF AndAlso Not DirectCast(Me.DefaultView, RecordsetClass).BOF Then
 			objPlanoSaudeTransferenciaInfo.NumCapRh_pstra =  Me.NumCapRh_pstra
 			objPlanoSaudeTransferenciaInfo.NumSeqTra_pstra =  Me.NumSeqTra_pstra
 			objPlanoSaudeTransferenciaInfo.CodPlano_pstra =  Me.CodPlano_pstra

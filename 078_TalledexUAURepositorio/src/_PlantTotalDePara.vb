@@ -819,9 +819,9 @@ Public MustInherit Class _PlantTotalDePara
 
     Public Function GetInfoData() As PlantTotalDeParaInfo
         Dim objPlantTotalDeParaInfo As PlantTotalDeParaInfo = New PlantTotalDeParaInfo
-        ' In ADO, EOF and BOF are both True only when the recordset has no rows. In that case a
+        ' In ADO, EOF or BOF is True when the recordset has no current row. In that case a
         ' blank Info is returned instead of an exception.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objPlantTotalDeParaInfo.Empresa_pltdp = Me.Empresa_pltdp
             objPlantTotalDeParaInfo.Obra_pltdp = Me.Obra_pltdp
             objPlantTotalDeParaInfo.Item_pltdp = Me.Item_pltdp

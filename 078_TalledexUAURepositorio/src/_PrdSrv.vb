@@ -2511,9 +2511,9 @@ Public MustInherit Class _PrdSrv
         ' Copies the current row into a new PrdSrvInfo. A nullable column that is null is left
         ' unset on the info.
         Dim objPrdSrvInfo As PrdSrvInfo = New PrdSrvInfo()
-        ' An info with nothing copied is returned only when the cursor is at both BOF and EOF,
-        ' as with an empty recordset.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' An info with nothing copied is returned when the cursor is at BOF or EOF, that is,
+        ' when there is no current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objPrdSrvInfo.NumProd_psc = NumProd_psc
             objPrdSrvInfo.Descricao_psc = Descricao_psc
             objPrdSrvInfo.Unidade_psc = Unidade_psc

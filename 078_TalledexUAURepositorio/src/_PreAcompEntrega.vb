@@ -1923,15 +1923,15 @@ Public MustInherit Class _PreAcompEntrega
 	End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. If the recordset is empty (both BOF and EOF),
-    ''' the object comes back with its default values. A null UsrAlt_pae or DataAlt_pae leaves the
+    ''' Copies the current row into a new info object. If there is no current row (BOF or EOF), the
+    ''' object comes back with its default values. A null UsrAlt_pae or DataAlt_pae leaves the
     ''' matching info field unset.
     ''' </summary>
     Public Function GetInfoData() As PreAcompEntregaInfo
 
         Dim objPreAcompEntregaInfo As New PreAcompEntregaInfo
 
-        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+        If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
             
 			
         	 objPreAcompEntregaInfo.Num_pae = Me.Num_pae

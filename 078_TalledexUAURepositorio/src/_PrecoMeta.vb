@@ -2904,13 +2904,13 @@ Public Sub Delete(ByVal objPrecoMetaInfo as PrecoMetaInfo)
 End Sub
 
 ''' <summary>
-''' Copies the current row into a new info. The test fails only when the view is both BOF and
-''' EOF, which is an empty set; then an info with default values is returned. For nullable
+''' Copies the current row into a new info. The test fails when the view is at BOF or EOF, so
+''' that there is no current row; then an info with default values is returned. For nullable
 ''' columns, a NULL leaves the info property unset.
 ''' </summary>
 Public Function GetInfoData() as PrecoMetaInfo
        Dim objPrecoMetaInfo As New PrecoMetaInfo
-	If Not Me.DefaultView.EOF   OrElse Not Me.DefaultView.BOF Then
+	If Not Me.DefaultView.EOF   AndAlso Not Me.DefaultView.BOF Then
 			objPrecoMetaInfo.Num_PrecoMeta = Me.Num_PrecoMeta
 			objPrecoMetaInfo.Unid_PrecoMeta = Me.Unid_PrecoMeta
 			' Column names are string literals here and must match ColumnNames.

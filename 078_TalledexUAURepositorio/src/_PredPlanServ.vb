@@ -1331,9 +1331,9 @@ Public MustInherit Class _PredPlanServ
 
 		Dim objPredPlanServInfo As New PredPlanServInfo
        
-        ' This is false only when the view is both BOF and EOF, that is, empty. In that case the
-        ' returned object is left as constructed.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when the view is at BOF or EOF, that is, when there is no current row.
+        ' In that case the returned object is left as constructed.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objPredPlanServInfo.Empresa_pps = Empresa_pps
             objPredPlanServInfo.Obra_pps = Obra_pps

@@ -1354,10 +1354,10 @@ Public MustInherit Class _PredPlanServOrcaGe
     Public Function GetInfoData() as PredPlanServOrcaGeInfo
             
         Dim objPredPlanServOrcaGeInfo As PredPlanServOrcaGeInfo = New PredPlanServOrcaGeInfo()
-        ' This test is false only when the view is at both BOF and EOF, which for an ADODB
-        ' recordset means it has no rows. In that case a fresh info object with nothing
+        ' This test is false when the view is at BOF or EOF, which for an ADODB recordset
+        ' means it has no current row. In that case a fresh info object with nothing
         ' assigned is returned.
-        If Not Me.DefaultView.EOF = True OrElse Not Me.DefaultView.BOF = True Then
+        If Not Me.DefaultView.EOF = True AndAlso Not Me.DefaultView.BOF = True Then
             
             objPredPlanServOrcaGeInfo.Num_opps = Me.Num_opps
             

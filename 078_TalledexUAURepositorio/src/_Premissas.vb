@@ -598,13 +598,13 @@ Public MustInherit Class _Premissas
     End Sub
 
     ''' <summary>
-    ''' When the set is empty (both BOF and EOF), this returns a PremissasInfo holding only
-    ''' default values rather than Nothing.
+    ''' When there is no current row (BOF or EOF), this returns a PremissasInfo holding
+    ''' only default values rather than Nothing.
     ''' </summary>
     Public Function GetInfoData() As PremissasInfo
 
         Dim penc As New PremissasInfo()
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 
             penc.NumSet_Prem = Me.NumSet_Prem
             penc.NumContEmpree_Prem = Me.NumContEmpree_Prem

@@ -809,12 +809,12 @@ Public MustInherit Class _ProcVinc
 
 
     ''' <summary>
-    ''' EOF and BOF are both true only when the recordset has no rows. In that case the returned
+    ''' EOF or BOF is true when the recordset has no current row. In that case the returned
     ''' ProcVincInfo is newly constructed and none of its fields are set.
     ''' </summary>
     Public Function GetInfoData() As ProcVincInfo
         Dim objInfo As New ProcVincInfo()
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             objInfo.Empresa_PrVinc = Me.Empresa_PrVinc
             objInfo.Obra_PrVinc = Me.Obra_PrVinc

@@ -2508,15 +2508,15 @@ Public MustInherit Class _ProcessoArquivoPgtoGerado
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info. With an empty row set, every field of the info comes
+	''' Copies the current row into a new info. With no current row, every field of the info comes
 	''' back at its default value.
 	''' </summary>
 	Public Function GetInfoData() As ProcessoArquivoPgtoGeradoInfo
 
 		Dim objProcessoArquivoPgtoGeradoInfo As ProcessoArquivoPgtoGeradoInfo = New ProcessoArquivoPgtoGeradoInfo()
 
-		' The branch is skipped only when BOF and EOF are both true, which is the empty case.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The branch is skipped when BOF or EOF is true, that is, when there is no current row.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
  
 			objProcessoArquivoPgtoGeradoInfo.Num_papg = Me.Num_papg 
 			objProcessoArquivoPgtoGeradoInfo.Empresa_papg = Me.Empresa_papg 

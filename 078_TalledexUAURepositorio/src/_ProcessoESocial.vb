@@ -2887,10 +2887,9 @@ Public MustInherit Class _ProcessoESocial
     Public Function GetInfoData() As ProcessoESocialInfo
         Dim infoData As New ProcessoESocialInfo
 
-        ' EOF and BOF are both true only for an empty recordset. In that case the info object
-        ' is returned with its default values. The check does not cover a cursor standing past
-        ' the last row, so callers should position on a row first.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row. In that case the info object is
+        ' returned with its default values.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             ' Numero_proce and the non-nullable columns are copied without a null check. The
             ' optional columns are copied only when they are not NULL.
             infoData.Numero_proce = Numero_proce

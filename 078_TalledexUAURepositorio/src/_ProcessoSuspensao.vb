@@ -1385,7 +1385,7 @@ Public MustInherit Class _ProcessoSuspensao
         ' only when the condition below holds.
         Dim objProcessoSuspensaoInfo As New ProcessoSuspensaoInfo
 
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objProcessoSuspensaoInfo.NumProcesso_susp = Me.NumProcesso_susp
 
             objProcessoSuspensaoInfo.Numero_susp = Me.Numero_susp

@@ -1825,10 +1825,10 @@ Public MustInherit Class _ProdutoContrato
 
         Dim objProdutoContratoInfo As ProdutoContratoInfo = New ProdutoContratoInfo
 
-        ' This test is false only when the view is at BOF and at EOF together, which in ADO
-        ' means the recordset holds no rows. In that case a fresh ProdutoContratoInfo is
+        ' This test is false when the view is at BOF or at EOF, which in ADO means the
+        ' recordset has no current row. In that case a fresh ProdutoContratoInfo is
         ' returned with nothing copied into it.
-        If Not(Me.DefaultView.EOF)  OrElse Not (Me.DefaultView.BOF) Then
+        If Not(Me.DefaultView.EOF)  AndAlso Not (Me.DefaultView.BOF) Then
             objProdutoContratoInfo.NumProd_prdc = Me.NumProd_prdc
             objProdutoContratoInfo.Empresa_prdc = Me.Empresa_prdc
             objProdutoContratoInfo.Obra_prdc = Me.Obra_prdc

@@ -596,9 +596,9 @@ Public MustInherit Class _Profissao
 
         Dim objProfissaoInfo As New ProfissaoInfo
         With objProfissaoInfo
-            ' EOF and BOF together mean there are no rows. In that case an empty ProfissaoInfo is
+            ' EOF or BOF means there is no current row. In that case an empty ProfissaoInfo is
             ' returned with no fields set.
-            If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+            If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             
                      .Num_pro = Me.Num_pro
             

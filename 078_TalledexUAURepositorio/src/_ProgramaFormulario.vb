@@ -1545,9 +1545,9 @@ Public MustInherit Class _ProgramaFormulario
 
         Dim objProgramaFormulario As New ProgramaFormularioInfo
 
-        ' Fields are copied unless the view is at both BOF and EOF. In that case the returned info
-        ' keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is at neither BOF nor EOF. Otherwise the returned
+        ' info keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objProgramaFormulario.CodPrg_pfrm = Me.CodPrg_pfrm
             objProgramaFormulario.CodFrm_pfrm = Me.CodFrm_pfrm
             objProgramaFormulario.Acao_pfrm = Me.Acao_pfrm

@@ -1896,9 +1896,9 @@ Public MustInherit Class _ProgramacaoFer
 
         Dim objProgramacaoFerInfo As New ProgramacaoFerInfo
 
-        ' With an empty recordset, EOF and BOF are both set, and the returned object keeps its
-        ' default values.
-        If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = False OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = False Then
+        ' With no current row, EOF or BOF is set, and the returned object keeps its default
+        ' values.
+        If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = False Then
 
 			objProgramacaoFerInfo.NumCapRH_PrgF = Me.NumCapRH_PrgF
 			objProgramacaoFerInfo.DataAnoAq_PrgF = Me.DataAnoAq_PrgF

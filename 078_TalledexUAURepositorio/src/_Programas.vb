@@ -1305,9 +1305,9 @@ Public MustInherit Class _Programas
 	Public Function GetInfoData() As Talledex.UAU.Repositorio.ProgramasInfo
 		Dim objProgramasInfo As Talledex.UAU.Repositorio.ProgramasInfo = New Talledex.UAU.Repositorio.ProgramasInfo()
 
-		' The returned info stays empty only when BOF and EOF are both true, that is when the view
-		' has no rows.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The returned info stays empty when BOF or EOF is true, that is when the view has no
+		' current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objProgramasInfo.Cod_prg = Me.Cod_prg
 			objProgramasInfo.Tit_prg = Me.Tit_prg

@@ -1351,9 +1351,9 @@ Public MustInherit Class _PropostaBloco
 
 	Public Function GetInfoData() As PropostaBlocoInfo
 		Dim objInfo As New PropostaBlocoInfo()
-		' The current row is copied only when the recordset is not at both EOF and BOF. Otherwise
+		' The current row is copied only when the recordset is at neither EOF nor BOF. Otherwise
 		' a PropostaBlocoInfo with default values is returned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Empresa_prp = Me.Empresa_prp
 			objInfo.Obra_prp = Me.Obra_prp
 			objInfo.Num_prp = Me.Num_prp

@@ -805,9 +805,10 @@ Public MustInherit Class _PropostaCAP
        '''</summary>
        Public Function GetInfoData() As PropostaCAPInfo
 		Dim objPropostaCAPInfo as PropostaCAPInfo = New PropostaCAPInfo()
-		' Fields are copied unless the view is at both BOF and EOF, which is the empty case.
-		' In that case the returned info keeps its default values (0, 0, Nothing).
-		If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF() Then
+		' Fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise the returned info keeps its default values (0, 0,
+		' Nothing).
+		If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
 			objPropostaCAPInfo.NumProp_pcap = Me.NumProp_pcap
 			objPropostaCAPInfo.NumTipoCap_pcap = Me.NumTipoCap_pcap
 			objPropostaCAPInfo.CAP_pcap = Me.CAP_pcap

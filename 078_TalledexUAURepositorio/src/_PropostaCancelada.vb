@@ -377,9 +377,9 @@ Public MustInherit Class _PropostaCancelada
    Public Function GetInfoData() As PropostaCanceladaInfo
       Dim objPropostaCanceladaInfo As New PropostaCanceladaInfo
 
-      ' This condition is false only when BOF and EOF are both set, which means the recordset
-      ' has no rows. In that case the Info object comes back with its default values.
-      If Not (DefaultView.EOF) OrElse Not (DefaultView.BOF) Then
+      ' This condition is false when BOF or EOF is set, which means the recordset has no
+      ' current row. In that case the Info object comes back with its default values.
+      If Not (DefaultView.EOF) AndAlso Not (DefaultView.BOF) Then
          objPropostaCanceladaInfo.Empresa_ppd = Empresa_ppd
          objPropostaCanceladaInfo.Obra_ppd = Obra_ppd
          objPropostaCanceladaInfo.NumPrpBloco_ppd = NumPrpBloco_ppd

@@ -1095,9 +1095,9 @@ Public MustInherit Class _PropostaClientes
 #Region "GetInfo"
 Public Function GetInfoData() As PropostaClientesInfo
 		Dim objPropostaClientesInfo As New PropostaClientesInfo
-		 ' A new info object with default values is returned only when the view is at both BOF and
-		 ' EOF, which happens when it has no rows.
-		 If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		 ' A new info object with default values is returned when the view is at BOF or EOF, which
+		 ' happens when it has no current row.
+		 If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
         	objPropostaClientesInfo.NumProp_pcli = NumProp_pcli
         	objPropostaClientesInfo.NumPptCliente_pcli = NumPptCliente_pcli
         	objPropostaClientesInfo.Tipo_Pcli = Tipo_Pcli

@@ -1955,9 +1955,9 @@ Public MustInherit Class _PropostaComissao
     ''' </summary>
     Public Function GetInfoData() As PropostaComissaoInfo
         Dim objInfo = New PropostaComissaoInfo()
-        ' The block is skipped only when EOF and BOF are both true, which in ADO means the view
-        ' has no rows. The caller then gets an info object with no values set.
-        If ((Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF)) Then
+        ' The block is skipped when EOF or BOF is true, which in ADO means the view has no
+        ' current row. The caller then gets an info object with no values set.
+        If ((Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF)) Then
             objInfo.NumProp_pcs = NumProp_pcs
             objInfo.Num_pcs = Num_pcs
             objInfo.CodPes_pcs = CodPes_pcs

@@ -784,10 +784,10 @@ Public MustInherit Class _PropostaComissaoParcelamento
 
         Dim objInfo As PropostaComissaoParcelamentoInfo = New PropostaComissaoParcelamentoInfo
 
-        ' Fields are copied unless the view is at BOF and EOF together, which in ADO means
-        ' there is no current record. In that case a new info object with default values is
-        ' returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is at neither BOF nor EOF; either one in ADO
+        ' means there is no current record. Otherwise a new info object with default values
+        ' is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objInfo.NumProp_pcp = Me.NumProp_pcp
 

@@ -1081,9 +1081,9 @@ End Property
 
     Public Function GetInfoData() As PropostaCustasRetencaoParcelaInfo
         Dim objInfo As PropostaCustasRetencaoParcelaInfo = New PropostaCustasRetencaoParcelaInfo()
-        ' The copy is skipped only when the view is at both BOF and EOF, which for an ADO
-        ' recordset means it holds no rows. The Info then keeps its default values.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The copy is skipped when the view is at BOF or EOF, which for an ADO recordset
+        ' means it has no current row. The Info then keeps its default values.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.NumPropPcr_pcrp = Me.NumPropPcr_pcrp
             objInfo.NumParc_pcrp = Me.NumParc_pcrp
             objInfo.CapRepasse_pcrp = Me.CapRepasse_pcrp

@@ -1496,10 +1496,10 @@ Public MustInherit Class _PropostaItens
 
     Public Function GetInfoData() As PropostaItensInfo
         Dim objPropostaItensInfo As New PropostaItensInfo()
-        ' Fields are copied unless the recordset is at both BOF and EOF, which ADO reports for
-        ' an empty recordset. In that case a default PropostaItensInfo is returned rather than
-        ' Nothing.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' Fields are copied only when there is a current row, that is, when the recordset is
+        ' at neither BOF nor EOF. Otherwise a default PropostaItensInfo is returned rather
+        ' than Nothing.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objPropostaItensInfo.Empresa_pit = Me.Empresa_pit
             objPropostaItensInfo.NumProp_pit = Me.NumProp_pit
             objPropostaItensInfo.Prod_pit = Me.Prod_pit

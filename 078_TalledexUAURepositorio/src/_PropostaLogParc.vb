@@ -1294,14 +1294,14 @@ Public MustInherit Class _PropostaLogParc
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new PropostaLogParcInfo. When EOF and BOF are both true
-	''' the recordset has no rows, and the returned object holds only its defaults.
+	''' Copies the current row into a new PropostaLogParcInfo. When EOF or BOF is true the
+	''' recordset has no current row, and the returned object holds only its defaults.
 	''' </summary>
 	Public Function GetInfoData() As PropostaLogParcInfo 
 	
            Dim objPropostaLogParcInfo As New PropostaLogParcInfo
 
-		If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
                Return objPropostaLogParcInfo 
 		End If
 

@@ -1043,12 +1043,12 @@ Public MustInherit Class _PropostaModeloParc
 	End Sub
 
 	''' <summary>
-	''' The test is false only when EOF and BOF are both true, which is an empty recordset. In that
+	''' The test is false when EOF or BOF is true, that is, when there is no current row. In that
 	''' case a new Info with default values is returned.
 	''' </summary>
 	Public Function GetInfoData() As PropostaModeloParcInfo
 		Dim objPropostaModeloParcInfo As PropostaModeloParcInfo = New PropostaModeloParcInfo()
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objPropostaModeloParcInfo.NumParam_pmp = Me.NumParam_pmp
 			objPropostaModeloParcInfo.NumProp_pmp = Me.NumProp_pmp
 			objPropostaModeloParcInfo.NumParc_pmp = Me.NumParc_pmp

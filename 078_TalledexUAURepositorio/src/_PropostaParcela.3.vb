@@ -169,10 +169,9 @@ Partial Public MustInherit Class _PropostaParcela
     ''' </summary>
     Public Function GetInfoData() As PropostaParcelaInfo
         Dim myPropostaParcelaInfo As New PropostaParcelaInfo
-        ' Fields are read unless the set is empty, which is when EOF and BOF are both true. EOF
-        ' alone does not skip the reads, so on a non-empty set the cursor must be on a record. On
-        ' an empty set the caller gets an info holding default values.
-        If Not (CType(DefaultView, UAUADODB.RecordsetClass).EOF AndAlso CType(DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        ' Fields are read only when there is a current row, that is, when neither EOF nor BOF is
+        ' true. With no current row the caller gets an info holding default values.
+        If Not (CType(DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(DefaultView, UAUADODB.RecordsetClass).BOF) Then
             myPropostaParcelaInfo.NumProp_ppar = NumProp_ppar
             myPropostaParcelaInfo.NumParc_ppar = NumParc_ppar
             myPropostaParcelaInfo.Tipo_pPar = Tipo_pPar

@@ -302,10 +302,10 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
     ''' </summary>
     Public Function GetInfoData() As PropostaParcelaRecebidaInfo
         Dim objPropostaParcelaRecebidaInfo As New PropostaParcelaRecebidaInfo
-        ' The block is skipped only when EOF and BOF are both true, which ADO reports for an empty
-        ' recordset. The caller then gets an info object with every field at its default. When
-        ' rows are present, it copies whatever row is current.
-        If (Not DefaultView.EOF OrElse Not DefaultView.BOF) Then
+        ' The block is skipped when EOF or BOF is true, which ADO reports when there is no current
+        ' row. The caller then gets an info object with every field at its default. Otherwise it
+        ' copies the current row.
+        If (Not DefaultView.EOF AndAlso Not DefaultView.BOF) Then
             ' AddNew never assigns Num_ppr, so the key is copied only in this direction, from row
             ' to info object.
             objPropostaParcelaRecebidaInfo.Num_ppr = Num_ppr

@@ -1048,9 +1048,9 @@ Public MustInherit Class _PropostaPlanoIndexador
 
         Dim objPropostaPlanoIndexadorInfo As New PropostaPlanoIndexadorInfo
 
-        ' Fields are copied unless the view is at both BOF and EOF, which is the state of an
-        ' empty set. In that case a new, unfilled info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise a new, unfilled info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objPropostaPlanoIndexadorInfo.NumProp_ppi = Me.NumProp_ppi
             objPropostaPlanoIndexadorInfo.Data_ppi = Me.Data_ppi

@@ -1077,15 +1077,15 @@ Public MustInherit Class _PropostaRecebAuto
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. The If is false only when EOF and BOF are
-	''' both set, which is the empty-set case. The object then comes back with nothing copied, never
+	''' Copies the current row into a new info object. The If is false when EOF or BOF is set, that
+	''' is, when there is no current row. The object then comes back with nothing copied, never
 	''' Nothing.
 	''' </summary>
 	Public Function GetInfoData() As PropostaRecebAutoInfo
 
 		Dim objPropostaRecebAutoInfo As New PropostaRecebAutoInfo
 		
-		If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
 			objPropostaRecebAutoInfo.Num_rea = Me.Num_rea
 			objPropostaRecebAutoInfo.Banco_rea = Me.Banco_rea

@@ -254,15 +254,15 @@ Partial Public Class _PropostaRecebAutoConfirmado
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new Info object. With no row at all, when EOF and BOF are
-	''' both true, a fresh Info object with default values is returned instead.
+	''' Copies the current row into a new Info object. With no current row, when EOF or BOF is
+	''' true, a fresh Info object with default values is returned instead.
 	''' </summary>
 	Public Function GetInfoData() As PropostaRecebAutoConfirmadoInfo
 		Dim objPropostaRecebAutoConfirmadoInfo As New PropostaRecebAutoConfirmadoInfo
 
-		' Both flags are true only for an empty set. A cursor past the last row of a non-empty
-		' set still goes into the copy.
-		If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+		' Either flag true means there is no current row. A cursor past the last row of a
+		' non-empty set skips the copy too.
+		If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
 			' The key is copied here, unlike in AddNew, so the returned object can be passed
 			' to Alter or Delete.

@@ -2907,9 +2907,9 @@ End Sub
 	Public Function GetInfoData() As PropostaRecebePgtoInfo
 		Dim objPropostaRecebePgtoInfo As PropostaRecebePgtoInfo = New PropostaRecebePgtoInfo()
 
-		' EOF and BOF both true means an empty recordset. In that case the returned Info keeps
+		' EOF or BOF true means there is no current row. In that case the returned Info keeps
 		' its default values.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objPropostaRecebePgtoInfo.Num_prpg = Me.Num_prpg
 			objPropostaRecebePgtoInfo.NumCont_prpg = Me.NumCont_prpg
 			objPropostaRecebePgtoInfo.Tipo_prpg = Me.Tipo_prpg

@@ -2067,9 +2067,9 @@ End Class
 
 		Dim objPropostaRecebePgtoCartaoInfo As PropostaRecebePgtoCartaoInfo = New PropostaRecebePgtoCartaoInfo
 
-		' BOF and EOF together mean the set has no rows, so a blank info is returned without
+		' BOF or EOF means there is no current row, so a blank info is returned without
 		' reading any column.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 			Return objPropostaRecebePgtoCartaoInfo
 		End If
 

@@ -609,9 +609,9 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
     Public Function GetInfoData() As PropostaRecebePgtoDivInfo
         Dim objPropostaRecebePgtoDivInfo As New PropostaRecebePgtoDivInfo()
 
-        ' The condition is false only when both EOF and BOF are true, which is the case for an
-        ' empty set. The method then returns an info object with no values copied.
-        If (DefaultView.EOF = False) OrElse (DefaultView.BOF = False) Then
+        ' The condition is false when EOF or BOF is true, that is, when there is no current
+        ' row. The method then returns an info object with no values copied.
+        If (DefaultView.EOF = False) AndAlso (DefaultView.BOF = False) Then
 
             objPropostaRecebePgtoDivInfo.NumPpr_rpd = Me.NumPpr_rpd
 

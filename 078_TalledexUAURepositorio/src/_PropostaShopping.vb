@@ -1731,9 +1731,9 @@ Public MustInherit Class _PropostaShopping
 
         Dim objPropostaShoppingInfo As PropostaShoppingInfo = New PropostaShoppingInfo
 
-        ' EOF and BOF both true means the recordset has no rows. The returned object then holds
-        ' only default values.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' EOF or BOF true means the recordset has no current row. The returned object then
+        ' holds only default values.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 	    objPropostaShoppingInfo.NumProp_psh = Me.NumProp_psh
 	    objPropostaShoppingInfo.CodAtividade_psh = Me.CodAtividade_psh
 	    objPropostaShoppingInfo.ContratoCto_psh = Me.ContratoCto_psh

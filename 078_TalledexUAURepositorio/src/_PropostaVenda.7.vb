@@ -14,11 +14,10 @@ Partial Public MustInherit Class _PropostaVenda
     ''' </remarks>
     Public Function GetInfoData() As PropostaVendaInfo
         Dim myEntityInfo As New PropostaVendaInfo
-        ' Both EOF and BOF are true only when the recordset has no rows. In that case no field is
+        ' EOF or BOF is true when the recordset has no current row. In that case no field is
         ' read, and the caller gets a PropostaVendaInfo holding only the values a new instance
-        ' starts with. In any other state the fields are read, so the cursor must already be on a
-        ' row before this is called.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' starts with. Otherwise the fields are read from the current row.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             ' The columns copied without an IsColumnNull check are read straight through their
             ' properties, so this copy relies on them holding a value in the current row. Moving a
             ' column from this group into the checked group, or back, changes what a caller sees
@@ -277,7 +276,7 @@ Partial Public MustInherit Class _PropostaVenda
             myEntityInfo.TermoReserva_pven = Me.TermoReserva_pven
         End If
         ' The result is created by New at the top and is never replaced, so this function never
-        ' returns Nothing, not even for an empty recordset.
+        ' returns Nothing, not even when there is no current row.
         Return myEntityInfo
     End Function
 

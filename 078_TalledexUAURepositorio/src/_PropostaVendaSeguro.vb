@@ -722,7 +722,7 @@ Public MustInherit Class _PropostaVendaSeguro
     End Sub
 
     ''' <summary>
-    ''' Returns a new info on every call. When the recordset has no rows (BOF and EOF both
+    ''' Returns a new info on every call. When the recordset has no current row (BOF or EOF
     ''' true), all fields keep their defaults. A NULL Cap_pvseg leaves the info's Cap_pvseg
     ''' unset rather than copying a value.
     ''' </summary>
@@ -730,7 +730,7 @@ Public MustInherit Class _PropostaVendaSeguro
 
         Dim objPropostaVendaSeguroInfo As New PropostaVendaSeguroInfo
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objPropostaVendaSeguroInfo.NumProp_pvseg = Me.NumProp_pvseg
 

@@ -1648,9 +1648,9 @@ End Sub
 Public Function GetInfoData() As ProrrogaInfo
 	Dim objProrrogaInfo As New ProrrogaInfo
 
-	' The block is skipped only when BOF and EOF are both set, which is the case for an empty
-	' view. An empty ProrrogaInfo is then returned.
-	If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+	' The block is skipped when BOF or EOF is set, that is, when the view has no current row.
+	' An empty ProrrogaInfo is then returned.
+	If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 		objProrrogaInfo.Empresa_pro = Me.Empresa_pro
 		objProrrogaInfo.NumProc_Pro = Me.NumProc_Pro
 		objProrrogaInfo.NumParc_Pro = Me.NumParc_Pro

@@ -566,12 +566,12 @@ End Function
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is both EOF and BOF, meaning no
-    ''' rows, it returns an info object with default values.
+    ''' Copies the current row into a new info object. When the view is at EOF or BOF, meaning no
+    ''' current row, it returns an info object with default values.
     ''' </summary>
     Public Function GetInfoData() As ProrrogacoesInfo
         Dim objInfo As New ProrrogacoesInfo
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Empresa_pror = Me.Empresa_pror
             objInfo.Chave_ProR = Me.Chave_ProR
             objInfo.TipoPror_ProR = Me.TipoPror_ProR

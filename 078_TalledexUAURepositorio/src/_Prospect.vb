@@ -853,9 +853,9 @@ Public MustInherit Class _Prospect
     Public Function GetInfoData() As ProspectInfo
         Dim vInfo As ProspectInfo = New ProspectInfo()
 
-        ' EOF and BOF together mean there are no rows. In that case an empty ProspectInfo is
+        ' EOF or BOF means there is no current row. In that case an empty ProspectInfo is
         ' returned and no field is read.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             vInfo.Num_ppt = Num_ppt
             ' For a null column the matching vInfo property is left unset, so the caller sees
             ' vInfo's own default for it. Non-nullable columns such as Tipo_ppt are copied

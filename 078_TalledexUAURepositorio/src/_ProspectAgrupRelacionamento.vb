@@ -1498,9 +1498,9 @@ Public MustInherit Class _ProspectAgrupRelacionamento
 	
 	Public Function GetInfoData () As ProspectAgrupRelacionamentoInfo
 		Dim objProspectAgrupRelacionamentoInfo as ProspectAgrupRelacionamentoInfo = New ProspectAgrupRelacionamentoInfo()
-		' The fields are copied unless the view is at both BOF and EOF, as on an empty view. In
-		' that case the info comes back holding only its defaults.
-		If Not me.DefaultView().EOF() OrElse Not me.DefaultView().BOF() Then
+		' The fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise the info comes back holding only its defaults.
+		If Not me.DefaultView().EOF() AndAlso Not me.DefaultView().BOF() Then
 			objProspectAgrupRelacionamentoInfo.NumProsp_par = Me.NumProsp_par
 			objProspectAgrupRelacionamentoInfo.NumGrlc_par = Me.NumGrlc_par
 			objProspectAgrupRelacionamentoInfo.NumPgr_par = Me.NumPgr_par

@@ -580,12 +580,12 @@ Public MustInherit Class _ProspectComentAcomp
     End Sub
     
     ''' <summary>
-    ''' Copies the current row into a new info object. When EOF and BOF are both true, meaning the
-    ''' set is empty, the object is returned without any values set.
+    ''' Copies the current row into a new info object. When EOF or BOF is true, meaning there is
+    ''' no current row, the object is returned without any values set.
     ''' </summary>
     Public Function GetInfoData() As ProspectComentAcompInfo
 		Dim objProspectComentAcompInfo as new ProspectComentAcompInfo		
-		If Not ((Me.DefaultView.EOF) AndAlso (Me.DefaultView.BOF)) Then
+		If Not ((Me.DefaultView.EOF) OrElse (Me.DefaultView.BOF)) Then
 
 				objProspectComentAcompInfo.NumProsp_ppa = NumProsp_ppa
 				objProspectComentAcompInfo.NumGrlc_pca = NumGrlc_pca

@@ -231,10 +231,10 @@ Public MustInherit Class _ProspectDependente
 
     Public Function GetInfoData() As ProspectDependenteInfo
         Dim objInfo As New ProspectDependenteInfo
-        ' The condition is false only when the recordset is both BOF and EOF, which is the
-        ' empty case. An empty recordset returns an info object with every field at its
-        ' default value.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The condition is false when the recordset is at BOF or EOF, that is, when there
+        ' is no current row. Then an info object with every field at its default value is
+        ' returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.NumPpt_Pdep = Me.NumPpt_Pdep
             objInfo.NumPptDep_Pdep = Me.NumPptDep_Pdep
             ' When a column is null, the info field is left at its default value instead of

@@ -927,9 +927,9 @@ Public class ProspectDocColumnNames
 
            Dim obj As ProspectDocInfo = New ProspectDocInfo()
 
-           ' The block is skipped only when both EOF and BOF are set, which is the
-           ' empty-recordset case. Then an info object with no values copied is returned.
-           If ((Not MyBase.DefaultView.EOF) OrElse (Not MyBase.DefaultView.BOF)) Then
+           ' The block is skipped when EOF or BOF is set, that is, when there is no
+           ' current row. Then an info object with no values copied is returned.
+           If ((Not MyBase.DefaultView.EOF) AndAlso (Not MyBase.DefaultView.BOF)) Then
                
                obj.NumPpt_ppd = Me.NumPpt_ppd
                obj.Tipo_ppd = Me.Tipo_ppd

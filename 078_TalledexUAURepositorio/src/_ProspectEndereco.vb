@@ -2787,13 +2787,13 @@ Public MustInherit Class _ProspectEndereco
     ''' <summary>
     ''' Preenche o InfoData com os dados da consulta
     ''' </summary>
-    ''' <returns>ProspectEnderecoInfo Preenchido com dados do Banco de Dados ou vazio caso nao existam dados no banco</returns>
+    ''' <returns>ProspectEnderecoInfo Preenchido com dados do Banco de Dados ou vazio caso nao haja registro corrente</returns>
     Public Function GetInfoData() As ProspectEnderecoInfo
         Dim objProspectEnderecoInfo As ProspectEnderecoInfo = New ProspectEnderecoInfo
 
-        ' EOF together with BOF means the record set is empty. In that case a new, unfilled
+        ' EOF or BOF means the record set has no current row. In that case a new, unfilled
         ' info is returned instead of reading fields.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objProspectEnderecoInfo
         End If
 

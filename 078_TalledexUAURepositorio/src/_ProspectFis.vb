@@ -2931,9 +2931,9 @@ Public MustInherit Class _ProspectFis
 	
 		Dim strProspectFisInfoData As New ProspectFisInfo()
 
-		' The body is skipped only when both EOF and BOF are set, that is, for an empty recordset.
-		' In that case an info object with nothing copied into it is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The body is skipped when EOF or BOF is set, that is, when there is no current row. In
+		' that case an info object with nothing copied into it is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' The key is copied without a null check, unlike every other column.
 			strProspectFisInfoData.NumPpt_ppf = NumPpt_ppf
  

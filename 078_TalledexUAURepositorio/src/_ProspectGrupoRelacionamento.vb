@@ -778,9 +778,9 @@ End sub
 	Public Function GetInfoData() As ProspectGrupoRelacionamentoInfo
 
 		Dim objProspectGrupoRelacionamento as ProspectGrupoRelacionamentoInfo	 = New ProspectGrupoRelacionamentoInfo()	
-		' An empty recordset (BOF and EOF together) returns an Info object with default values,
-		' never Nothing.
-		If not(Me.DefaultView.EOF AND Me.DefaultView.BOF) Then
+		' With no current row (BOF or EOF) it returns an Info object with default values, never
+		' Nothing.
+		If not(Me.DefaultView.EOF OR Me.DefaultView.BOF) Then
 
 			objProspectGrupoRelacionamento.NumProsp_pgr = Me.NumProsp_pgr
 			objProspectGrupoRelacionamento.NumGrlc_pgr = Me.NumGrlc_pgr

@@ -1401,13 +1401,13 @@ Public MustInherit Class _ProspectHistoricoRespons
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is both BOF and EOF (no rows),
-    ''' the blank info object is returned. Columns that are null in the row are left unset on the
-    ''' info object.
+    ''' Copies the current row into a new info object. When the view is at BOF or EOF (no current
+    ''' row), the blank info object is returned. Columns that are null in the row are left unset on
+    ''' the info object.
     ''' </summary>
     Public Function GetInfoData() As ProspectHistoricoResponsInfo
         Dim prospecthistoricorespons As New ProspectHistoricoResponsInfo()
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             prospecthistoricorespons.NumProsp_phr = Me.NumProsp_phr
             prospecthistoricorespons.Num_phr = Me.Num_phr
             prospecthistoricorespons.CodPesRespons_phr = Me.CodPesRespons_phr

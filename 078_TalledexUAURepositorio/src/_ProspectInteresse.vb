@@ -1032,9 +1032,9 @@ Public MustInherit Class _ProspectInteresse
 
 	Public Function GetInfoData() As ProspectInteresseInfo
 		Dim info as ProspectInteresseInfo = New ProspectInteresseInfo()
-		' A view with both BOF and EOF set holds no rows, so a blank info is returned. No column
+		' A view with BOF or EOF set has no current row, so a blank info is returned. No column
 		' property is read in that case.
-		If DefaultView.EOF = True AND DefaultView.BOF = True then Return info
+		If DefaultView.EOF = True OR DefaultView.BOF = True then Return info
 
 		info.Num_ppi = Me.Num_ppi
 		info.NumPpt_ppi = Me.NumPpt_ppi

@@ -1174,12 +1174,12 @@ Public MustInherit Class _ProspectInteresseBairro
 		End Sub
 
 		''' <summary>
-		''' Copies the current row into a new info object. When the view has no rows, EOF and BOF
-		''' are both set and the object comes back with nothing assigned.
+		''' Copies the current row into a new info object. When the view has no current row, EOF
+		''' or BOF is set and the object comes back with nothing assigned.
 		''' </summary>
 		Public Function GetInfoData() As ProspectInteresseBairroInfo
 			Dim objProspectInteresseBairroInfo as New ProspectInteresseBairroInfo()
-			If ((Not me.DefaultView.EOF) OrElse (Not me.DefaultView.BOF)) Then
+			If ((Not me.DefaultView.EOF) AndAlso (Not me.DefaultView.BOF)) Then
                 'quando usar a biblioteca C# VirtualDB.dll, no select * from, caso nao haja nada no cursor, ocorre erro na coluna NumPpt_pib
 				objProspectInteresseBairroInfo.NumPpt_pib = Me.NumPpt_pib
 				objProspectInteresseBairroInfo.NumPpi_pib = Me.NumPpi_pib

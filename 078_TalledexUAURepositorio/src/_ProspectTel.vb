@@ -1341,15 +1341,15 @@ Public MustInherit Class _ProspectTel
 
     End Sub
     ''' <summary>
-    ''' Fills the object whenever the cursor is not at both BOF and EOF, so an empty recordset
-    ''' returns a new ProspectTelInfo with no values set. Null optional columns are left unset on
-    ''' the returned object rather than copied as zero.
+    ''' Fills the object only when the cursor is at neither BOF nor EOF, so with no current row
+    ''' it returns a new ProspectTelInfo with no values set. Null optional columns are left unset
+    ''' on the returned object rather than copied as zero.
     ''' </summary>
     Public Function GetInfoData() As ProspectTelInfo
 
         Dim objProspectTelInfo As New ProspectTelInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		    objProspectTelInfo.NumProsp_ptl = Me.NumProsp_ptl
 			objProspectTelInfo.Fone_ptl = Me.Fone_ptl

@@ -13,10 +13,9 @@ Partial Public MustInherit Class _ProvDesc
     ''' </summary>
     Public Function GetInfoData() As ProvDescInfo
         Dim oEntidadeInfo As New ProvDescInfo
-        ' The copy is skipped only when EOF and BOF are both set, which ADO reports for an empty
-        ' recordset. In that case every property of the returned object keeps its default. If only
-        ' one of the two flags is set, the block still runs and reads the current position.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' The copy is skipped when EOF or BOF is set, which ADO reports when there is no current
+        ' row. In that case every property of the returned object keeps its default.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             ' The columns from here down to DataCad_PD are copied with no null check, so they rely
             ' on the row holding a value in each of them. A column that can be NULL in the table

@@ -752,16 +752,16 @@ Public MustInherit Class _ProvDescAdiantQuinz
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. On an empty recordset it returns an object
+	''' Copies the current row into a new info object. With no current row it returns an object
 	''' with every field at its default.
 	''' </summary>
 	Public Function GetInfoData() As ProvDescAdiantQuinzInfo
 		
         Dim objProvDescAdiantQuinzInfo As New ProvDescAdiantQuinzInfo
 		
-		' This condition is false only when EOF and BOF are both true, which means the recordset
-		' has no rows.
-		if (Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF()) Then
+		' This condition is false when EOF or BOF is true, which means the recordset has no
+		' current row.
+		if (Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF()) Then
 		
 			objProvDescAdiantQuinzInfo.NumCapRH_PdAdQ   = Me.NumCapRH_PdAdQ
 			objProvDescAdiantQuinzInfo.DataFolha_PdAdQ   = Me.DataFolha_PdAdQ

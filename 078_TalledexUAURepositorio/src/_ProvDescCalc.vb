@@ -1196,9 +1196,9 @@ Public Function GetInfoData() As ProvDescCalcInfo
 
     Dim objProvDescCalcInfo As ProvDescCalcInfo = new ProvDescCalcInfo()
 
-    ' EOF and BOF together mean the view has no rows; in that case a fresh info object with its
+    ' EOF or BOF means the view has no current row; in that case a fresh info object with its
     ' initial values is returned.
-    If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+    If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
         objProvDescCalcInfo.NumCapRH_PDC = Me.NumCapRH_PDC
         objProvDescCalcInfo.DataFolha_PDC = Me.DataFolha_PDC

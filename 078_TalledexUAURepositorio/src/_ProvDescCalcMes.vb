@@ -2375,9 +2375,9 @@ Public MustInherit Class _ProvDescCalcMes
 		
 		Dim _ProvDescCalcMesInfo As New ProvDescCalcMesInfo
 		
-		' This is false only when EOF and BOF are both set, as on an empty row set. In that case
-		' an info object with default values is returned.
-		If Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF Then
+		' This is false when EOF or BOF is set, that is, when there is no current row. In that
+		' case an info object with default values is returned.
+		If Not Me.DefaultView.EOF And Not Me.DefaultView.BOF Then
 		
 			_ProvDescCalcMesInfo.NumCapRH_PDCM = Me.NumCapRH_PDCM
 			_ProvDescCalcMesInfo.DataFolha_PDCM = Me.DataFolha_PDCM

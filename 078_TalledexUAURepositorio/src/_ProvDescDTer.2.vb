@@ -175,14 +175,14 @@ Partial Public Class _ProvDescDTer
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. Nothing is copied when the view is both BOF and EOF,
+    ''' Copies the current row into a new info. Nothing is copied when the view is at BOF or EOF,
     ''' and the empty info is returned. NULL columns are left unset on the info.
     ''' </summary>
     Public Function GetInfoData() As ProvDescDTerInfo
         Dim objProvDescDTerInfoData As ProvDescDTerInfo
         objProvDescDTerInfoData = New ProvDescDTerInfo
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objProvDescDTerInfoData.NumCapRH_PDDTer = NumCapRH_PDDTer
             objProvDescDTerInfoData.DataFolha_PDDTer = DataFolha_PDDTer

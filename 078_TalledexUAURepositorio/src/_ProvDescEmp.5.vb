@@ -367,9 +367,9 @@ Partial Public MustInherit Class _ProvDescEmp
         ' only default values.
         Dim objProvDescEmpInfo As New ProvDescEmpInfo
 
-        ' This is false only when both EOF and BOF are set, which is the case for a view with no
-        ' rows.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This is false when EOF or BOF is set, which is the case for a view with no current
+        ' row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objProvDescEmpInfo.CodProvDesc_PDEmp = CodProvDesc_PDEmp
             objProvDescEmpInfo.CodEmp_PDEmp = CodEmp_PDEmp

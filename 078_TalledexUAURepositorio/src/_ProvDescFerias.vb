@@ -2191,9 +2191,9 @@ Public MustInherit Class _ProvDescFerias
     Public Function GetInfoData() As ProvDescFeriasInfo
         Dim objProvDescFeriasInfo As ProvDescFeriasInfo
         objProvDescFeriasInfo = New ProvDescFeriasInfo
-        ' The block is skipped only when the view is at both EOF and BOF, which ADO reports for an
-        ' empty recordset. In that case an info object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block is skipped when the view is at EOF or BOF, which ADO reports when there is no
+        ' current row. In that case an info object with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objProvDescFeriasInfo.CodProvDesc_PDFer = Me.CodProvDesc_PDFer
             objProvDescFeriasInfo.NumCapRH_PDFer = Me.NumCapRH_PDFer
             objProvDescFeriasInfo.DataAnoAq_PDFer = Me.DataAnoAq_PDFer

@@ -591,9 +591,9 @@ Public MustInherit Class _ProvDescFeriasDetalhe
     Public Function GetInfoData() As ProvDescFeriasDetalheInfo
         Dim objProvDescFeriasDetalheInfo As ProvDescFeriasDetalheInfo = New ProvDescFeriasDetalheInfo()
 
-        ' This condition is false only when BOF and EOF are both true, which means the view is
-        ' empty. In that case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This condition is false when BOF or EOF is true, which means the view has no current
+        ' row. In that case the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objProvDescFeriasDetalheInfo.CodProvDesc_PDFerD = CodProvDesc_PDFerD
             objProvDescFeriasDetalheInfo.NumCapRH_PDFerD = NumCapRH_PDFerD
             objProvDescFeriasDetalheInfo.DataAnoAq_PDFerD = DataAnoAq_PDFerD

@@ -372,9 +372,10 @@ Partial Public MustInherit Class _ProvDescFunc
     ''' -----------------------------------------------------------------------------
     Public Function GetInfoData() As ProvDescFuncInfo
         Dim objProvDescFuncInfo As New ProvDescFuncInfo()
-        ' Fields are read unless EOF and BOF are both true, which in ADO happens when the
-        ' recordset has no rows. In that case the new object is returned with no field filled.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' Fields are read only when neither EOF nor BOF is true; in ADO one of them is set
+        ' when the recordset has no current row. In that case the new object is returned with
+        ' no field filled.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             objProvDescFuncInfo.CodProvDesc_PDFunc = Me.CodProvDesc_PDFunc
             objProvDescFuncInfo.NumCapRH_PDFunc = Me.NumCapRH_PDFunc

@@ -226,9 +226,9 @@ Partial Public MustInherit Class _ProvDescRescisao
         Dim objProvDescRescisaoInfo As ProvDescRescisaoInfo
         objProvDescRescisaoInfo = New ProvDescRescisaoInfo
 
-        ' EOF and BOF both true means the recordset has no rows. In that case an info object with
-        ' default values is returned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF true means the recordset has no current row. In that case an info object
+        ' with default values is returned.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objProvDescRescisaoInfo.NumCapRH_PdRes = Me.NumCapRH_PdRes
             objProvDescRescisaoInfo.CodProvDesc_PdRes = Me.CodProvDesc_PdRes
             objProvDescRescisaoInfo.NumRes_PdRes = Me.NumRes_PdRes

@@ -1306,12 +1306,12 @@ Public MustInherit Class _ProvDescTarefa
     End Sub
 
     ''' <summary>
-    ''' A new object is always returned. When the view is at both BOF and EOF, it keeps its default
-    ''' field values.
+    ''' A new object is always returned. When the view is at BOF or EOF, it keeps its default field
+    ''' values.
     ''' </summary>
     Public Function GetInfoData() As ProvDescTarefaInfo
         Dim objProvDescTarefaInfo As New ProvDescTarefaInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objProvDescTarefaInfo.CodPesSind_PDTar = Me.CodPesSind_PDTar
             objProvDescTarefaInfo.CodProvDesc_PDTar = Me.CodProvDesc_PDTar
             objProvDescTarefaInfo.ComposicaoTarefa_PDTar = Me.ComposicaoTarefa_PDTar

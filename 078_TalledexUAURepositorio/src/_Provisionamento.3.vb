@@ -52,14 +52,15 @@ Partial Public MustInherit Class _Provisionamento
 
 #Region "Nao editar manualmente este código"
     ''' <summary>
-    ''' Copies the columns of the current record into a new ProvisionamentoInfo. On an empty
-    ''' recordset no column is read and a default-valued object is returned, never Nothing.
+    ''' Copies the columns of the current record into a new ProvisionamentoInfo. With no
+    ''' current row no column is read and a default-valued object is returned, never
+    ''' Nothing.
     ''' </summary>
     Public Function GetInfoData() As ProvisionamentoInfo
         Dim objInfo As New ProvisionamentoInfo
-        ' BOF and EOF are both true together only on an empty recordset. One flag on its own
-        ' does not skip the copy.
-        If Not ((Me.DefaultView.EOF) AndAlso (Me.DefaultView.BOF)) Then
+        ' BOF or EOF is true when there is no current row. Either flag on its own skips the
+        ' copy.
+        If Not ((Me.DefaultView.EOF) OrElse (Me.DefaultView.BOF)) Then
             objInfo.Empresa_Prov = Empresa_Prov
             objInfo.Obra_Prov = Obra_Prov
             objInfo.NumCapRH_Prov = NumCapRH_Prov

@@ -1574,12 +1574,10 @@ Public MustInherit Class _QuadroHorarioEmp
 	Public Function GetInfoData() As QuadroHorarioEmpInfo
 	
 	Dim objQuadroHorarioEmpInfo As New QuadroHorarioEmpInfo
-	' The empty info is returned only when the cursor is at both EOF and BOF, which means no rows
-	' at all.
-	If Me.DefaultView.EOF Then
-		If Me.DefaultView.BOF  Then
-			Return objQuadroHorarioEmpInfo
-		End If
+	' The empty info is returned when the cursor is at EOF or BOF, which means there is no
+	' current row.
+	If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
+		Return objQuadroHorarioEmpInfo
 	End If
 			
 		 objQuadroHorarioEmpInfo.Num_QdHEmp = Me.Num_QdHEmp

@@ -1682,9 +1682,9 @@ Public MustInherit Class _QualiForReferencia
 		Dim objQualiForReferenciaInfo As QualiForReferenciaInfo
 		objQualiForReferenciaInfo = New QualiForReferenciaInfo
 
-		' Fields are read unless the view is at both BOF and EOF, which is the case for an
-		' empty set. In that case a blank info object is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are read only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise a blank info object is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' The key is copied without a null check, unlike every other column.
 			objQualiForReferenciaInfo.Cod_QualiRef = Cod_QualiRef
 			' For a null column the info property keeps its default value, and SetColumnNull

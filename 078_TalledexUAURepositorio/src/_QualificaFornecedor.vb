@@ -1908,9 +1908,9 @@ Public MustInherit Class _QualificaFornecedor
 
         objInfo = New QualificaFornecedorInfo
 
-        ' EOF and BOF together mean the recordset holds no rows. In that case a new info
+        ' EOF or BOF means the recordset has no current row. In that case a new info
         ' object is returned with default values and no fields copied.
-        If Not (CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF) Then
+        If Not (CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF) Then
 
             objInfo.Num_Quali = Me.Num_Quali
 

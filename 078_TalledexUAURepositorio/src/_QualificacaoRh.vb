@@ -1581,12 +1581,12 @@ Public MustInherit Class _QualificacaoRh
 	End Sub
 
 	''' <summary>
-	''' Returns the current row as an info object. When the recordset is empty (EOF and BOF both
+	''' Returns the current row as an info object. When there is no current row (EOF or BOF
 	''' true), a new info object with default values is returned.
 	''' </summary>
 	Public Function GetInfoData() As QualificacaoRhInfo
 		Dim objQualificacaoRhInfo As New QualificacaoRhInfo
-		If CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF Then
+		If CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF Then
 			Return objQualificacaoRhInfo
 		Else		
 			objQualificacaoRhInfo.NumCapRH_qRh	= Me.NumCapRH_qRh

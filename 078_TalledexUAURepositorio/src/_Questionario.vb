@@ -466,9 +466,9 @@ Public MustInherit Class _Questionario
 
     Public Function GetInfoData() As QuestionarioInfo
         Dim objQuestionarioInfo As New QuestionarioInfo
-        ' Values are copied unless the view is at both BOF and EOF, which is an empty set. In that
-        ' case a blank QuestionarioInfo is returned.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' Values are copied only when there is a current row, that is, when the view is at neither
+        ' BOF nor EOF. Otherwise a blank QuestionarioInfo is returned.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objQuestionarioInfo.NumForm_Quest = Me.NumForm_Quest
             objQuestionarioInfo.DataCad_Quest = Me.DataCad_Quest
             objQuestionarioInfo.UsrCad_Quest = Me.UsrCad_Quest

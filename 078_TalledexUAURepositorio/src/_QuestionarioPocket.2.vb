@@ -228,8 +228,8 @@ Partial Public MustInherit Class _QuestionarioPocket
 	''' </history>
 	Public Overloads Function GetInfoData() As QuestionarioPocketInfo
 		Dim objQuestionarioPocketInfo As New QuestionarioPocketInfo()
-		' With BOF and EOF both true there is no current row, and a new, empty object is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' With BOF or EOF true there is no current row, and a new, empty object is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objQuestionarioPocketInfo.NumForm_qtp = NumForm_qtp
 			objQuestionarioPocketInfo.Identificador_qtp = Identificador_qtp
 			objQuestionarioPocketInfo.UsrCad_qtp = UsrCad_qtp

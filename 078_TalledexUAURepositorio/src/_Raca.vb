@@ -439,9 +439,9 @@ Public MustInherit Class _Raca
 
 	Public Function GetInfoData() As RacaInfo
 		Dim infoData As RacaInfo = New RacaInfo()
-		' The row is copied unless the view is at both BOF and EOF. On an empty set that holds,
-		' and an empty RacaInfo is returned.
-		If (Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)) Then
+		' The row is copied only when the view is at neither BOF nor EOF. With no current row
+		' one of them holds, and an empty RacaInfo is returned.
+		If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
 			infoData.Codigo_Raca = Me.Codigo_Raca
 		
 			If (Me.IsColumnNull("Descricao_Raca")) Then

@@ -2269,13 +2269,13 @@ Public MustInherit Class _RateioAdiantamento
 #End Region
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the view is at both BOF and EOF, the info comes
-    ''' back with its defaults. NULL columns are left unassigned on the info.
+    ''' Copies the current row into a new info. When the view is at BOF or EOF, the info comes back
+    ''' with its defaults. NULL columns are left unassigned on the info.
     ''' </summary>
     Public Function GetInfoData() As RateioAdiantamentoInfo
         Dim objRateioAdiantamentoInfo As RateioAdiantamentoInfo = New RateioAdiantamentoInfo()
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objRateioAdiantamentoInfo.Num_RatAdiant = Me.Num_RatAdiant
             
             If (MyBase.IsColumnNull("Empresa_RatAdiant")) Then

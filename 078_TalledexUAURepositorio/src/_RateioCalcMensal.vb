@@ -1105,9 +1105,9 @@ Public MustInherit Class _RateioCalcMensal
     ''' </summary>
     Public Function GetInfoData() As RateioCalcMensalInfo
         Dim info As RateioCalcMensalInfo = New RateioCalcMensalInfo()
-        ' The copy is skipped only when the recordset is both at BOF and at EOF, which is the case
-        ' for an empty set. In that case an info object with no fields set is returned.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The copy is skipped when the recordset is at BOF or at EOF, that is, when there is no
+        ' current row. In that case an info object with no fields set is returned.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             info.Num_RatCalcM = Me.Num_RatCalcM
             If MyBase.IsColumnNull("Empresa_RatCalcM") Then
                 MyBase.SetColumnNull("Empresa_RatCalcM")

@@ -3264,9 +3264,9 @@ Public MustInherit Class _RateioCalculo
     Public Function GetInfoData() As RateioCalculoInfo
         Dim objRateioCalculoInfo As RateioCalculoInfo = New RateioCalculoInfo()
 
-        ' The test fails only when EOF and BOF are both set, which means an empty row set. In
-        ' that case a fresh info object with its own defaults is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when EOF or BOF is set, which means there is no current row. In that
+        ' case a fresh info object with its own defaults is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Only the current row is read, so the caller positions it first, for example with
             ' Item or a key search.
             objRateioCalculoInfo.Num_RatCalc = Me.Num_RatCalc
@@ -3363,7 +3363,7 @@ Public MustInherit Class _RateioCalculo
             End If
         End If
 
-        ' An object is always returned, never Nothing, even when there are no rows.
+        ' An object is always returned, never Nothing, even when there is no current row.
         Return objRateioCalculoInfo
     End Function
 

@@ -989,10 +989,10 @@ Public MustInherit Class _RateioDecTerc
     ''' </summary>
     Public Function GetInfoData() As RateioDecTercInfo
         Dim objRateioDecTercInfo As New RateioDecTercInfo
-        ' This test fails only when the recordset is at BOF and EOF together, which ADO
-        ' reports for an empty recordset; then a blank info is returned. A non-empty recordset
-        ' whose cursor has moved past the last row is at EOF but not BOF, so it still passes.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' This test fails when the recordset is at BOF or EOF, which ADO reports when there is
+        ' no current row; then a blank info is returned. That includes a non-empty recordset
+        ' whose cursor has moved past the last row.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objRateioDecTercInfo.Num_RatDecTerc = Me.Num_RatDecTerc
             ' When a column is null, the info's field is simply not assigned. The
             ' SetColumnNull call acts on this entity's own row, not on the info.

@@ -1160,9 +1160,9 @@ Public MustInherit Class _RateioFerias
 	
 	Public Function GetInfoData() As RateioFeriasInfo
 		Dim objRateioFeriasInfo As RateioFeriasInfo = New RateioFeriasInfo()
-		' The condition is false only when the recordset is at BOF and EOF together, that is, when
-		' it holds no rows. In that case the info object comes back with its defaults.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The condition is false when the recordset is at BOF or EOF, that is, when it has no
+		' current row. In that case the info object comes back with its defaults.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objRateioFeriasInfo.Num_RatFer = Me.Num_RatFer
 			' For a null column the info member keeps its default instead of being read through
 			' the typed property.

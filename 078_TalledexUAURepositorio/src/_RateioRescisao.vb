@@ -2506,12 +2506,12 @@ Public MustInherit Class _RateioRescisao
     End Sub
 
     ''' <summary>
-    ''' This copies the current row into a new info object. For an empty recordset, where both EOF
-    ''' and BOF are true, the returned info has no fields set.
+    ''' This copies the current row into a new info object. With no current row, where EOF or BOF
+    ''' is true, the returned info has no fields set.
     ''' </summary>
     Public Function GetInfoData() As RateioRescisaoInfo
         Dim objRateioRescisaoInfo As New RateioRescisaoInfo()
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             ' Key and non-nullable columns are copied directly. For nullable columns, a null in
             ' the row leaves the matching info field unassigned.
             objRateioRescisaoInfo.Num_RatRes = Me.Num_RatRes

@@ -1328,9 +1328,9 @@ Public MustInherit Class _ReajusteContrato
 
 	Public Function GetInfoData() As ReajusteContratoInfo
 		Dim info As ReajusteContratoInfo = New ReajusteContratoInfo()
-		' The fields are read unless the recordset is both EOF and BOF, which is the empty case.
-		' On an empty recordset the returned info keeps only its default values.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The fields are read only when there is a current row, that is, when the recordset is
+		' at neither BOF nor EOF. Otherwise the returned info keeps only its default values.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			info.Empresa_rc = Me.Empresa_rc
 			info.Contrato_rc = Me.Contrato_rc
 			info.Cod_rc = Me.Cod_rc

@@ -1184,7 +1184,7 @@ Public Function GetInfoData() As ReajusteContratoHistInfo
 	
 	Dim objReajusteContratoHistInfo As New ReajusteContratoHistInfo()
 
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		
 		objReajusteContratoHistInfo.Empresa_rcHist = Me.Empresa_rcHist
   		objReajusteContratoHistInfo.Contrato_rcHist = Me.Contrato_rcHist

@@ -2985,11 +2985,10 @@ End Class
 	''' </summary>
 	Public Function GetInfoData() As RecebAutoInfo 
 		Dim objRecebAutoInfo As RecebAutoInfo = new RecebAutoInfo 
-		' The condition is false only when EOF and BOF are both set, which is the ADO state of an
-		' empty recordset. In that case the returned Info holds only the values a new
-		' RecebAutoInfo starts with. When the cursor is merely past the last row of a non-empty
-		' set, the condition is still true and the property reads below run on that position.
-		If Not(Me.DefaultView.EOF) OrElse Not(Me.DefaultView.BOF) then
+		' The condition is false when EOF or BOF is set, which is how ADO reports that there is
+		' no current row. In that case the returned Info holds only the values a new
+		' RecebAutoInfo starts with. That includes a cursor past the last row of a non-empty set.
+		If Not(Me.DefaultView.EOF) AndAlso Not(Me.DefaultView.BOF) then
 			objRecebAutoInfo.SeuNum_Rea = Me.SeuNum_Rea
 			objRecebAutoInfo.Banco_Rea = Me.Banco_Rea
 			objRecebAutoInfo.NumParcPrc_Rea = Me.NumParcPrc_Rea

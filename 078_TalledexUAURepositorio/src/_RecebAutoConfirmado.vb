@@ -3639,16 +3639,16 @@ Public MustInherit Class _RecebAutoConfirmado
 
 #Region "GetInfoData"
 	''' <summary>
-	''' Copies the current row into a new info object. With an empty recordset, where EOF and BOF
-	''' are both true, it returns an info object with no columns assigned.
+	''' Copies the current row into a new info object. With no current row, where EOF or BOF is
+	''' true, it returns an info object with no columns assigned.
 	''' </summary>
 	Public Function GetInfoData() As RecebAutoConfirmadoInfo
 
 		Dim objRecebAutoConfirmadoInfo As RecebAutoConfirmadoInfo = New RecebAutoConfirmadoInfo
 
-		' EOF and BOF are both true only on an empty recordset. Any loaded row, including one
-		' reached after moving, gets copied.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' EOF or BOF is true when there is no current row. Only a row the cursor stands on
+		' gets copied.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objRecebAutoConfirmadoInfo.SeuNum_Rea = Me.SeuNum_Rea
 			objRecebAutoConfirmadoInfo.Banco_Rea = Me.Banco_Rea
 			objRecebAutoConfirmadoInfo.NumParcPrc_Rea = Me.NumParcPrc_Rea

@@ -2085,15 +2085,15 @@ Public MustInherit Class _RecebePgto
 	End Sub
 
 	''' <summary>
-	''' Copies the row under the cursor into a new transfer object. If the recordset is both BOF and
-	''' EOF, which happens when it is empty, the object comes back with its default values.
+	''' Copies the row under the cursor into a new transfer object. If the recordset is at BOF or
+	''' EOF, so that there is no current row, the object comes back with its default values.
 	''' </summary>
 	Public Function GetInfoData() As RecebePgtoInfo
 		Dim objInfo As RecebePgtoInfo = New RecebePgtoInfo()
 
-		' The copy is skipped only when both flags are set. If just one of them is true, the
-		' fields are still read.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The copy is skipped when either flag is set. The fields are read only when both
+		' are false.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objInfo.Empresa_rpg = Me.Empresa_rpg
 			objInfo.NumReceb_Rpg = Me.NumReceb_Rpg
 			objInfo.Tipo_Rpg = Me.Tipo_Rpg

@@ -2348,11 +2348,11 @@ Public MustInherit Class _RecebePgtoCartao
 
         Dim objRecebePgtoCartaoInfo As RecebePgtoCartaoInfo = New RecebePgtoCartaoInfo()
 
-        ' The fields are copied unless both EOF and BOF are true, which is the empty-recordset
-        ' case. An empty set still returns a new info object with its default values, never
-        ' Nothing. The copy also runs when only one flag is set, for example after moving past
-        ' the last row of a non-empty set.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' The fields are copied only when neither EOF nor BOF is true, that is, when there is
+        ' a current row. With no current row it still returns a new info object with its
+        ' default values, never Nothing. That includes a cursor moved past the last row of a
+        ' non-empty set.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objRecebePgtoCartaoInfo.NumReceb_rpc = Me.NumReceb_rpc
             objRecebePgtoCartaoInfo.Tipo_rpc = Me.Tipo_rpc

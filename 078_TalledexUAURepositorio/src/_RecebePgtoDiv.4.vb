@@ -83,15 +83,14 @@ Partial Public MustInherit Class _RecebePgtoDiv
     End Sub
 
     ''' <summary>
-    ''' Builds a data object from the current row of the view. It never returns Nothing: for an
-    ''' empty view the caller gets a new, unfilled RecebePgtoDivInfo.
+    ''' Builds a data object from the current row of the view. It never returns Nothing: with
+    ''' no current row the caller gets a new, unfilled RecebePgtoDivInfo.
     ''' </summary>
     Public Function GetInfoData() As RecebePgtoDivInfo
         Dim objInfo As New RecebePgtoDivInfo
-        ' EOF and BOF are both true only when the view has no rows, so this test skips the
-        ' copy for an empty view alone. A cursor that is merely at EOF on a non-empty view
-        ' still enters the block.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when the view has no current row, and this test skips the
+        ' copy then. A cursor at EOF on a non-empty view skips it too.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objInfo.Empresa_Rpd = Me.Empresa_Rpd
             objInfo.NumReceb_Rpd = Me.NumReceb_Rpd
             objInfo.TipoRpg_Rpd = Me.TipoRpg_Rpd
@@ -173,7 +172,7 @@ Partial Public MustInherit Class _RecebePgtoDiv
             End If
         End If
         ' The object is returned whether or not any field was filled, so callers cannot use
-        ' Nothing to detect an empty view.
+        ' Nothing to detect a missing row.
         Return objInfo
     End Function
 

@@ -206,9 +206,9 @@ Partial Public MustInherit Class _RecebePgtoDivEstorno
 			
 			Dim objRecebePgtoDivEstornoInfo As New RecebePgtoDivEstornoInfo
 			
-			' An empty recordset, where BOF and EOF are both true, returns an instance with every
+			' With no current row, where BOF or EOF is true, it returns an instance with every
 			' field at its default.
-			If (not (DefaultView.EOF AndAlso  DefaultView.BOF)) Then
+			If (not (DefaultView.EOF OrElse  DefaultView.BOF)) Then
 				objRecebePgtoDivEstornoInfo.Empresa_rpde = Empresa_rpde
 				objRecebePgtoDivEstornoInfo.NumReceb_rpde = NumReceb_rpde
 				objRecebePgtoDivEstornoInfo.TipoRpg_rpde = TipoRpg_rpde

@@ -862,12 +862,12 @@ Private _joins As JoinsProxy = Nothing
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info object. When the recordset is both BOF and EOF,
-    ''' as when it is empty, the object is returned with its default values.
+    ''' Copies the current row into a new Info object. When the recordset is at BOF or EOF, so
+    ''' that there is no current row, the object is returned with its default values.
     ''' </summary>
     Public Function GetInfoData() As ReceberRecebidaObrasInfo
         Dim objReceberRecebidaObrasInfo As ReceberRecebidaObrasInfo = New ReceberRecebidaObrasInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objReceberRecebidaObrasInfo.NumRrcp_rrco = Me.NumRrcp_rrco
             objReceberRecebidaObrasInfo.Empresa_rrco = Me.Empresa_rrco
             objReceberRecebidaObrasInfo.Obra_rrco = Me.Obra_rrco

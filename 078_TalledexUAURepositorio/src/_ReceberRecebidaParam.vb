@@ -1863,14 +1863,12 @@ Public MustInherit Class _ReceberRecebidaParam
      
         Dim objReceberRecebidaParamInfo As New ReceberRecebidaParamInfo()
 
-        ' A blank info is returned only when the view is at both EOF and BOF, which happens when
-        ' it holds no rows. A blank info has Num_rrcp 0 and default dates, so it fails
+        ' A blank info is returned when the view is at EOF or BOF, which happens when it has no
+        ' current row. A blank info has Num_rrcp 0 and default dates, so it fails
         ' ValidaDadosNotNull if passed on.
-        If Me.DefaultView.EOF Then
-            'Beffore First e EOF , não carrega
-            If Me.DefaultView.BOF Then
-                Return objReceberRecebidaParamInfo
-            End If
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
+            'Beffore First ou EOF , não carrega
+            Return objReceberRecebidaParamInfo
         End If
 
     

@@ -112,9 +112,9 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
         Dim objInfo As ReceberRecebidaParcelasInfo
         objInfo = New ReceberRecebidaParcelasInfo()
 
-        ' EOF and BOF together mean the recordset holds no rows. The caller then gets an info
+        ' EOF or BOF means the recordset has no current row. The caller then gets an info
         ' object with only its initial values, and no column is read.
-        If DefaultView.EOF AndAlso DefaultView.BOF Then Return objInfo
+        If DefaultView.EOF OrElse DefaultView.BOF Then Return objInfo
 
         ' These four are copied without a null check, unlike most columns below.
         objInfo.Num_rrc = Num_rrc

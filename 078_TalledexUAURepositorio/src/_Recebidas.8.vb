@@ -8,10 +8,9 @@ Partial Public MustInherit Class _Recebidas
     ''' </summary>
     Public Function GetInfoData() As RecebidasInfo
         Dim objRecebidas As New RecebidasInfo
-        ' The block is skipped only when EOF and BOF are both true, which ADO reports for an empty
-        ' recordset. If the cursor is past the last row of a non-empty recordset, BOF is False, so
-        ' the copy still runs.
-        If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+        ' The block is skipped when EOF or BOF is true, which ADO reports when there is no current
+        ' row. That includes a cursor past the last row of a non-empty recordset.
+        If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
             ' The seven key columns, from Empresa_rec through NumParcGer_Rec, are read with no
             ' IsColumnNull test. A null in any of them goes straight to its property getter.
             objRecebidas.Empresa_rec = Me.Empresa_rec
@@ -346,8 +345,8 @@ Partial Public MustInherit Class _Recebidas
                 objRecebidas.NumMdrPreferencial_rec = Me.NumMdrPreferencial_rec
             End If
         End If
-        ' An empty recordset still returns a new RecebidasInfo, never Nothing. Callers cannot use
-        ' Nothing to detect "no row". They get an object whose members all hold their initial
+        ' With no current row it still returns a new RecebidasInfo, never Nothing. Callers cannot
+        ' use Nothing to detect "no row". They get an object whose members all hold their initial
         ' values.
         Return objRecebidas
     End Function

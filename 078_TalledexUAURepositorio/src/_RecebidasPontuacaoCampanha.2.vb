@@ -122,9 +122,9 @@ Partial Public MustInherit Class _RecebidasPontuacaoCampanha
 
     Public Function GetInfoData() As RecebidasPontuacaoCampanhaInfo
         Dim objRecebidasPontuacaoCampanhaInfo As RecebidasPontuacaoCampanhaInfo = New RecebidasPontuacaoCampanhaInfo
-        ' An empty recordset, where both BOF and EOF are set, yields a data object with default
+        ' With no current row, where BOF or EOF is set, it yields a data object with default
         ' values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objRecebidasPontuacaoCampanhaInfo.Num_rpc = Me.Num_rpc
             objRecebidasPontuacaoCampanhaInfo.NumRpd_rpc = Me.NumRpd_rpc
             objRecebidasPontuacaoCampanhaInfo.NumCd_rpc = Me.NumCd_rpc

@@ -1893,9 +1893,9 @@ Public MustInherit Class _RecebidasPontuacaoDesconto
 
         Dim objRecebidasPontuacaoDescontoInfo As RecebidasPontuacaoDescontoInfo = New RecebidasPontuacaoDescontoInfo()
 
-        ' The copy is skipped only when the view is at both BOF and EOF, which is the empty case.
-        ' In that case the info object keeps its initial values.
-        If Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF Then
+        ' The copy is skipped when the view is at BOF or EOF, that is, when there is no current
+        ' row. In that case the info object keeps its initial values.
+        If Not Me.DefaultView.EOF And Not Me.DefaultView.BOF Then
 
 
             objRecebidasPontuacaoDescontoInfo.Num_rpd = Num_rpd

@@ -1168,13 +1168,13 @@ Public MustInherit Class _RecebimentoAssociativoExtrato
     End Sub
 
     ''' <summary>
-    ''' When the view has no rows at all (BOF and EOF both true), an Info object with default values
-    ''' is returned instead of raising an error. Otherwise the current row is copied.
+    ''' When the view has no current row (BOF or EOF true), an Info object with default values is
+    ''' returned instead of raising an error. Otherwise the current row is copied.
     ''' </summary>
     Public Function GetInfoData() As RecebimentoAssociativoExtratoInfo
         Dim objReturn As New RecebimentoAssociativoExtratoInfo()
 
-        If Not (Me.DefaultView.EOF = True And Me.DefaultView.BOF = True) Then
+        If Not (Me.DefaultView.EOF = True Or Me.DefaultView.BOF = True) Then
 
             objReturn.Banco_rae = Me.Banco_rae
             objReturn.CodigoLancameno_rae = Me.CodigoLancameno_rae

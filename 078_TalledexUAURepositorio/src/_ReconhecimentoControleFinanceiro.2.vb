@@ -259,14 +259,14 @@ Partial Public MustInherit Class _ReconhecimentoControleFinanceiro
 
 	End Sub
 	''' <summary>
-	''' Copies the current row into a new Info. When the recordset is both BOF and EOF, as when it
-	''' is empty, the Info comes back with its defaults.
+	''' Copies the current row into a new Info. When the recordset is at BOF or EOF, so that there
+	''' is no current row, the Info comes back with its defaults.
 	''' </summary>
 	Public Function GetInfoData() As ReconhecimentoControleFinanceiroInfo
 		
 		Dim objReconhecimentoControleFinanceiroInfo As New ReconhecimentoControleFinanceiroInfo()
 
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 			objReconhecimentoControleFinanceiroInfo.EmpresaEs_rcf = Me.EmpresaEs_rcf
 			objReconhecimentoControleFinanceiroInfo.BancoEs_rcf = Me.BancoEs_rcf
 			objReconhecimentoControleFinanceiroInfo.ContaEs_rcf = Me.ContaEs_rcf

@@ -2883,9 +2883,9 @@ Public MustInherit Class _ReconhecimentoJurosObra
     ''' </summary>
     Public Function GetInfoData() As ReconhecimentoJurosObraInfo
         Dim objReconhecimentoJurosObraInfo As New ReconhecimentoJurosObraInfo
-        ' The block runs unless BOF and EOF are both true, which ADO reports for an empty
-        ' recordset. On an empty recordset the returned info keeps its default values.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' The block runs only when neither BOF nor EOF is true; ADO sets one of them when
+        ' there is no current row. Otherwise the returned info keeps its default values.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objReconhecimentoJurosObraInfo.Num_RJO = Num_RJO
             objReconhecimentoJurosObraInfo.NU_CNPJ_AGRUPADOR_RJO = NU_CNPJ_AGRUPADOR_RJO
             objReconhecimentoJurosObraInfo.NU_CNPJ_CONSTRUTORA_RJO = NU_CNPJ_CONSTRUTORA_RJO

@@ -697,13 +697,13 @@ Public MustInherit Class _RecursoTreinamento
     End Sub
 
     ''' <summary>
-    ''' Returns an info filled from the current row. An empty set, where BOF and EOF are both
-    ''' set, yields a new info with nothing copied.
+    ''' Returns an info filled from the current row. With no current row, where BOF or EOF is
+    ''' set, it yields a new info with nothing copied.
     ''' </summary>
     Public Function GetInfoData() As RecursoTreinamentoInfo
         Dim objInfo As RecursoTreinamentoInfo = New RecursoTreinamentoInfo()
 
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objInfo.NumSol_RecTre = Me.NumSol_RecTre
             objInfo.NumTipRec_RecTre = Me.NumTipRec_RecTre
             ' A null Utilizado_RecTre or Anexos_RecTre leaves that property unset on the

@@ -1014,9 +1014,9 @@ Public MustInherit Class _RegistroControleServico
 
         objRegistroControleServicoInfo = New RegistroControleServicoInfo()
 
-        ' EOF and BOF are both true only when the recordset is empty. In that case the returned
+        ' EOF or BOF is true when the recordset has no current row. In that case the returned
         ' info is freshly constructed and holds no values from any row.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 
             objRegistroControleServicoInfo.Num_ContServ = Me.Num_ContServ
             objRegistroControleServicoInfo.CodServico_ContServ = Me.CodServico_ContServ

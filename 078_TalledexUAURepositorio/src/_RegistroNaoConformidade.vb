@@ -1112,9 +1112,9 @@ Public MustInherit Class _RegistroNaoConformidade
 	''' </summary>
 	Public Function GetInfoData() As RegistroNaoConformidadeInfo
 		Dim objInfo As New RegistroNaoConformidadeInfo()
-		' The copy is skipped only when EOF and BOF are both set, which for an ADO recordset means
-		' it holds no rows. When just one of them is set, the copy still runs.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The copy is skipped when EOF or BOF is set, which for an ADO recordset means it has no
+		' current row. Either one alone skips it.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			' The key is copied without a null check.
 			objInfo.Num_RNConf = Num_RNConf
 			' A null column leaves the data object's field untouched. The SetColumnNull call acts

@@ -1694,9 +1694,9 @@ Public MustInherit Class _RegistroRecebiveisContrato
 #Region "Get Info"
     Public Function GetInfoData() As RegistroRecebiveisContratoInfo
         Dim objRegistroRecebiveisContratoInfo As New RegistroRecebiveisContratoInfo()
-        ' The test is false only when BOF and EOF are both true, that is, when no rows are loaded.
-        ' In that case an Info object with default values is returned rather than Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test is false when BOF or EOF is true, that is, when there is no current row. In
+        ' that case an Info object with default values is returned rather than Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objRegistroRecebiveisContratoInfo.Num_rrc = Me.Num_rrc
             objRegistroRecebiveisContratoInfo.RefExtEmpreendimento_rrc = Me.RefExtEmpreendimento_rrc
             objRegistroRecebiveisContratoInfo.RefExtContrato_rrc = Me.RefExtContrato_rrc

@@ -728,9 +728,9 @@ Public MustInherit Class _RegistroRecebiveisDomicilioBancario
 
 		Dim info As New RegistroRecebiveisDomicilioBancarioInfo
 		
-		' Only a set that is both at EOF and at BOF (an empty one) is skipped. In that case
-		' the returned info keeps its default values, including key 0.
-		If Not (Me.DefaultView.Eof AndAlso Me.DefaultView.Bof) Then
+		' A set at EOF or at BOF (one with no current row) is skipped. In that case the
+		' returned info keeps its default values, including key 0.
+		If Not (Me.DefaultView.Eof OrElse Me.DefaultView.Bof) Then
 			
 			info.Num_rrdb = Num_rrdb
 

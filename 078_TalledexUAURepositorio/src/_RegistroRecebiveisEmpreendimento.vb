@@ -778,10 +778,10 @@ End Function
     Public Function GetInfoData() As RegistroRecebiveisEmpreendimentoInfo
         Dim objRegistroRecebiveisEmpreendimentoInfo As New RegistroRecebiveisEmpreendimentoInfo()
 
-        ' This is false only when EOF and BOF are both true, which is the case for an empty row
-        ' set. In that case the returned info keeps its default values (0, Nothing,
+        ' This is false when EOF or BOF is true, which is the case when there is no current
+        ' row. In that case the returned info keeps its default values (0, Nothing,
         ' DateTime.MinValue) and no exception is raised.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objRegistroRecebiveisEmpreendimentoInfo.Num_rre = Me.Num_rre
 			objRegistroRecebiveisEmpreendimentoInfo.RefExtEmpreendimento_rre = Me.RefExtEmpreendimento_rre
 			objRegistroRecebiveisEmpreendimentoInfo.DataCad_rre = Me.DataCad_rre

@@ -1339,10 +1339,9 @@ Public MustInherit Class _RegistroRecebiveisMutuario
 	Public Function GetInfoData () As RegistroRecebiveisMutuarioInfo
 
 		Dim retorno As New RegistroRecebiveisMutuarioInfo
-		' The condition is false only when the cursor is at both BOF and EOF, meaning there is no
-		' current row. In that case an info holding only default values is returned, not an
-		' exception.
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' The condition is false when the cursor is at BOF or EOF, meaning there is no current
+		' row. In that case an info holding only default values is returned, not an exception.
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
 			retorno.Num_rrm = Me.Num_rrm
 			retorno.TipoOperacao_rrm = Me.TipoOperacao_rrm

@@ -1319,7 +1319,7 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 	End Sub
 
 	''' <summary>
-	''' Copies the current row into a new Info object. If the view is at both BOF and EOF, the
+	''' Copies the current row into a new Info object. If the view is at BOF or EOF, the
 	''' object is returned with default values.
 	''' </summary>
 	Public Function GetInfoData() As RegistroRecebiveisMutuarioContatoInfo
@@ -1327,7 +1327,7 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 		Dim objRegistroRecebiveisMutuarioContatoInfo As RegistroRecebiveisMutuarioContatoInfo
 		objRegistroRecebiveisMutuarioContatoInfo = New RegistroRecebiveisMutuarioContatoInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objRegistroRecebiveisMutuarioContatoInfo.Num_rrmc = Me.Num_rrmc
 			objRegistroRecebiveisMutuarioContatoInfo.TipoOperacao_rrmc = Me.TipoOperacao_rrmc
 			objRegistroRecebiveisMutuarioContatoInfo.DataCad_rrmc = Me.DataCad_rrmc

@@ -1636,7 +1636,7 @@ Public MustInherit Class _RegistroRecebiveisParcelaContrato
         Dim objRegistroRecebiveisParcelaContratoInfo As RegistroRecebiveisParcelaContratoInfo = New RegistroRecebiveisParcelaContratoInfo()
 
         ' Verifica se existe algum registro carregado antes de dar Get nas propriedades.
-        If CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF Then
+        If CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF Then
             Return objRegistroRecebiveisParcelaContratoInfo
         End If
         

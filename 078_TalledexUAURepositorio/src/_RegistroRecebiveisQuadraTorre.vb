@@ -735,10 +735,10 @@ Public MustInherit Class _RegistroRecebiveisQuadraTorre
 
         Dim objRegistroRecebiveisQuadraTorreInfo As New RegistroRecebiveisQuadraTorreInfo
 
-        ' BOF and EOF both true means the recordset has no rows. In that case the new, unfilled
+        ' BOF or EOF true means the recordset has no current row. In that case the new, unfilled
         ' info is returned instead of Nothing, so callers must check its fields rather than test
         ' for Nothing.
-        If MyBase.DefaultView.EOF And MyBase.DefaultView.BOF Then
+        If MyBase.DefaultView.EOF Or MyBase.DefaultView.BOF Then
             GetInfoData = objRegistroRecebiveisQuadraTorreInfo
             Exit Function
         End If

@@ -1841,13 +1841,13 @@ Public MustInherit Class _RegistroRecebiveisUnidade
     End Sub
 
     ''' <summary>
-    ''' Returns a new info object filled from the current row. The copy is skipped only when the
-    ''' cursor is at both BOF and EOF, which in an ADO recordset means it holds no rows. In that
-    ''' case every field keeps its default.
+    ''' Returns a new info object filled from the current row. The copy is skipped when the
+    ''' cursor is at BOF or EOF, which in an ADO recordset means there is no current row. In
+    ''' that case every field keeps its default.
     ''' </summary>
     Public Function GetInfoData() As RegistroRecebiveisUnidadeInfo
         Dim result As New RegistroRecebiveisUnidadeInfo()
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             result.Num_rru = Num_rru
             result.DataCad_rru = DataCad_rru
             result.UsrCad_rru = UsrCad_rru

@@ -172,9 +172,9 @@ Partial Public Class _RegistroRecebiveisVinculoContratoMutuario
 
         Dim objRegistroRecebiveisVinculoContratoMutuarioInfo As New RegistroRecebiveisVinculoContratoMutuarioInfo
 
-        ' On an empty view, where BOF and EOF are both set, no field is read and the info keeps
-        ' its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row, where BOF or EOF is set, no field is read and the info keeps its
+        ' default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objRegistroRecebiveisVinculoContratoMutuarioInfo.Num_rrvcm = Me.Num_rrvcm
             objRegistroRecebiveisVinculoContratoMutuarioInfo.DataCad_rrmc = Me.DataCad_rrmc

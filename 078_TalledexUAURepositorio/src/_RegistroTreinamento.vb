@@ -1023,14 +1023,14 @@ Public MustInherit Class _RegistroTreinamento
 #Region "GetInfo"
 
     ''' <summary>
-    ''' Copies the current row into a new RegistroTreinamentoInfo. When the view has no rows,
-    ''' EOF and BOF are both true, and an empty info object is returned without reading any
-    ''' field.
+    ''' Copies the current row into a new RegistroTreinamentoInfo. When the view has no
+    ''' current row, EOF or BOF is true, and an empty info object is returned without reading
+    ''' any field.
     ''' </summary>
     Public Function GetInfoData() As RegistroTreinamentoInfo
         Dim objInfo As New RegistroTreinamentoInfo
 
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objInfo
         End If
 

@@ -652,9 +652,9 @@ End If
 
 Public Function GetInfoData() As RegistrosArquivosInfo
 Dim InfoData As RegistrosArquivosInfo = New RegistrosArquivosInfo()			
-' The Info is filled unless BOF and EOF are both set, which ADO reports for an empty
-' recordset. On an empty recordset it comes back with its default values.
-If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+' The Info is filled only when neither BOF nor EOF is set; ADO sets one of them when
+' there is no current row. Otherwise it comes back with its default values.
+If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 InfoData.ID_rap = Me.ID_rap
 InfoData.IDarp_rap = Me.IDarp_rap
 InfoData.NumeroLinha_rap = Me.NumeroLinha_rap

@@ -1504,10 +1504,9 @@ Public MustInherit Class _RegrasInadimplencia
 
 		Dim objRegrasInadimplenciaInfo As RegrasInadimplenciaInfo = New RegrasInadimplenciaInfo()
 
-		' This condition is false only when the recordset is both at EOF and at BOF, which
-		' means it holds no rows. In that case a blank Info object is returned rather than an
-		' error.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' This condition is false when the recordset is at EOF or at BOF, which means it has
+		' no current row. In that case a blank Info object is returned rather than an error.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objRegrasInadimplenciaInfo.Id_rin = Me.Id_rin
 

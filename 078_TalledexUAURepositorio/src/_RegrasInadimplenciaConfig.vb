@@ -652,9 +652,9 @@ Public MustInherit Class _RegrasInadimplenciaConfig
 	Public Function GetInfoData() As RegrasInadimplenciaConfigInfo
 		Dim objRegrasInadimplenciaConfigInfo As New RegrasInadimplenciaConfigInfo
 
-		' EOF and BOF together mean the recordset has no rows, so an empty info object is returned
-		' instead of reading the current row.
-		If CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF Then
+		' EOF or BOF means the recordset has no current row, so an empty info object is returned
+		' instead of reading a row.
+		If CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF Then
 			Return objRegrasInadimplenciaConfigInfo
 		End If
 

@@ -1558,14 +1558,14 @@ Public MustInherit Class _RegrasSenhaUAU
 
 #Region "Pega informações dos Dados da Classe"
     ''' <summary>
-    ''' Copies the current row into a new info object. On an empty recordset, where both EOF and
-    ''' BOF are true, an empty info object is returned.
+    ''' Copies the current row into a new info object. With no current row, where EOF or BOF is
+    ''' true, an empty info object is returned.
     ''' </summary>
     Public Function GetInfoData() As RegrasSenhaUAUInfo
         Dim objRegrasSenhaUAUInfo As New RegrasSenhaUAUInfo()
-        ' Either flag being False counts as having a current row. Only the empty case, with
-        ' both flags set, skips the copy.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' Only both flags being False counts as having a current row. Either flag set skips
+        ' the copy.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             ' The key and MetodoLogin_RgrShUau are read without a null check. For the other
             ' columns, a null leaves the matching info field unset.
             objRegrasSenhaUAUInfo.Num_RgrShUau = Me.Num_RgrShUau

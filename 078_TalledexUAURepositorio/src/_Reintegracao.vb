@@ -718,9 +718,9 @@ Public MustInherit Class _Reintegracao
     
 		Dim dadosReintegracao As ReintegracaoInfo = New ReintegracaoInfo()
         
-		' The info object is filled whenever the recordset is not both at EOF and BOF. An
-		' empty recordset returns an info object with nothing set.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		' The info object is filled only when the recordset is at neither EOF nor BOF.
+		' With no current row it returns an info object with nothing set.
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
         
 			dadosReintegracao.NumCapRH_Reint = Me.NumCapRH_Reint
 			dadosReintegracao.NumReint_Reint = Me.NumReint_Reint

@@ -594,9 +594,9 @@ Public MustInherit Class _RelAdmObraProc
 
     Public Function GetInfoData() As RelAdmObraProcInfo
         Dim info As RelAdmObraProcInfo = New RelAdmObraProcInfo()
-        ' The copy is skipped only when BOF and EOF are both true, which ADO reports for an empty
-        ' recordset. In that case the returned info keeps its default values and is never Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when BOF or EOF is true, which ADO reports when there is no current
+        ' row. In that case the returned info keeps its default values and is never Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             info.Empresa_RelProc = Me.Empresa_RelProc
             info.ObraProc_RelProc = Me.ObraProc_RelProc
             info.NumProc_RelProc = Me.NumProc_RelProc

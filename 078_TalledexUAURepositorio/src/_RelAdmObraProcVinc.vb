@@ -1388,9 +1388,9 @@ Private _joins As JoinsProxy = Nothing
 
 	Public Function GetInfoData() As RelAdmObraProcVincInfo
 		Dim objRelAdmObraProcVincInfo As RelAdmObraProcVincInfo = New RelAdmObraProcVincInfo()
-   		' Fields are copied unless the view is at both BOF and EOF, which is the empty case.
-   		' In that case the returned Info keeps its default values.
-   		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+   		' Fields are copied only when there is a current row, that is, when the view is at
+   		' neither BOF nor EOF. Otherwise the returned Info keeps its default values.
+   		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objRelAdmObraProcVincInfo.Empresa_RelProcVinc = Me.Empresa_RelProcVinc
 			objRelAdmObraProcVincInfo.ObraProc_RelProcVinc = Me.ObraProc_RelProcVinc
 			objRelAdmObraProcVincInfo.NumProc_RelProcVinc = Me.NumProc_RelProcVinc

@@ -1277,10 +1277,10 @@ End Class
     Public Function GetInfoData() As RelacionamentoInfo
         Dim objRelacionamentoInfo As New RelacionamentoInfo
 
-        ' Fields are copied unless the view is both EOF and BOF, which means it is empty. In that
-        ' case the returned object keeps its defaults. A new object is always returned, never
-        ' Nothing.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is at neither EOF nor BOF, that is, when there is
+        ' a current row. Otherwise the returned object keeps its defaults. A new object is always
+        ' returned, never Nothing.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objRelacionamentoInfo.Num_rlc = Me.Num_rlc
             objRelacionamentoInfo.Descr_rlc = Me.Descr_rlc
             objRelacionamentoInfo.Tempo_rlc = Me.Tempo_rlc

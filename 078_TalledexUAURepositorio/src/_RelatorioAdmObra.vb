@@ -3084,9 +3084,9 @@ Public Function GetInfoData() As RelatorioAdmObraInfo
 
 	Dim objRelatorioAdmObraInfo As New RelatorioAdmObraInfo()
 
-	' This is false only when both EOF and BOF hold, which happens on an empty recordset. In that
-	' case the info object is returned with all members at their defaults.
-	IF Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+	' This is false when EOF or BOF holds, that is, when there is no current row. In that case
+	' the info object is returned with all members at their defaults.
+	IF Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 		objRelatorioAdmObraInfo.Empresa_RelAdmObr = Me.Empresa_RelAdmObr
 		objRelatorioAdmObraInfo.Obra_RelAdmObr = Me.Obra_RelAdmObr
 		objRelatorioAdmObraInfo.Num_RelAdmObr = Me.Num_RelAdmObr

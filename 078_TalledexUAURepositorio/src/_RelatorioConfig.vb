@@ -672,9 +672,9 @@ Public MustInherit Class _RelatorioConfig
 	Public Overloads Function GetInfoData() As RelatorioConfigInfo
 		Dim objRelatorioConfigInfo As New RelatorioConfigInfo
 		
-		' This test is false only when the view is at both BOF and EOF, which means an empty
-		' set. In that case the returned object keeps its default values.
-		If Not Me.DefaultView.EOF() OrElse Not Me.DefaultView.BOF Then
+		' This test is false when the view is at BOF or EOF, that is, when there is no
+		' current row. In that case the returned object keeps its default values.
+		If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF Then
 			objRelatorioConfigInfo.NumEtc_relc = NumEtc_relc
 			objRelatorioConfigInfo.NumCons_relc = NumCons_relc
 			objRelatorioConfigInfo.NumEcg_relc = NumEcg_relc

@@ -2105,9 +2105,9 @@ Public MustInherit Class _RelatorioParametro
         Dim objRelatorioParametroInfo As RelatorioParametroInfo
         objRelatorioParametroInfo = New RelatorioParametroInfo()
 
-        ' The copy is skipped only when the view is at both BOF and EOF, which ADO reports for
-        ' an empty recordset. In that case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when the view is at BOF or EOF, which ADO reports when there is
+        ' no current row. In that case the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objRelatorioParametroInfo.NumEtc_relp = NumEtc_relp
             objRelatorioParametroInfo.NumCons_relp = NumCons_relp

@@ -1423,10 +1423,10 @@ Public MustInherit Class _RelatorioParametroUsuario
 
         Dim objRelatorioParametroUsuarioInfo As RelatorioParametroUsuarioInfo = New RelatorioParametroUsuarioInfo
 
-        ' EOF and BOF are both true only when the recordset has no rows. In that case the
-        ' fields are not read, and an Info holding its default values is returned instead of
+        ' EOF or BOF is true when the recordset has no current row. In that case the fields
+        ' are not read, and an Info holding its default values is returned instead of
         ' Nothing.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objRelatorioParametroUsuarioInfo.NumEtcRelp_rpu = Me.NumEtcRelp_rpu
             objRelatorioParametroUsuarioInfo.NumConsRelp_rpu = Me.NumConsRelp_rpu
             objRelatorioParametroUsuarioInfo.NumEcgRelp_rpu = Me.NumEcgRelp_rpu

@@ -153,10 +153,10 @@ Partial Public MustInherit Class _RelatorioTexto
     Public Function GetInfoData() As RelatorioTextoInfo
         ' When there is no current record, a new empty object is returned, never Nothing.
         Dim objRelatorioTextoInfo As New RelatorioTextoInfo
-        ' Se EOF e BOF forem True, então não retornará nenhum registro. Portando
-        ' teste primeiro se o RecordSet está vazio para evitar o erro de que não
+        ' Se EOF ou BOF for True, então não retornará nenhum registro. Portando
+        ' teste primeiro se o RecordSet tem registro corrente para evitar o erro de que não
         ' possui registro corrente
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             '  Atribui os valores das colunas do registro corrente ao objeto
             objRelatorioTextoInfo.NumEtc_reltxt = Me.NumEtc_reltxt
             objRelatorioTextoInfo.Num_reltxt = Me.Num_reltxt

@@ -942,9 +942,9 @@ Public MustInherit Class _RemessaTerceirizadaEmpObr
 
 		Dim objRemessaTerceirizadaEmpObrInfo As New RemessaTerceirizadaEmpObrInfo
 
-		' The fields are copied unless the recordset is at both BOF and EOF, which means it is
-		' empty. In that case the returned Info keeps its default values.
-		If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = False OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = False Then 
+		' The fields are copied only when there is a current row, that is, when the recordset
+		' is at neither BOF nor EOF. Otherwise the returned Info keeps its default values.
+		If CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF = False Then 
 
 			objRemessaTerceirizadaEmpObrInfo.Empresa_rte = Me.Empresa_rte
 			objRemessaTerceirizadaEmpObrInfo.Obra_rte = Me.Obra_rte

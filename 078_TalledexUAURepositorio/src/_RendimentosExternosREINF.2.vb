@@ -241,10 +241,10 @@ Partial Public Class _RendimentosExternosREINF
 
         Dim objRendimentosExternosREINFInfo As New RendimentosExternosREINFInfo()
 
-        ' Fields are copied unless the view is at both EOF and BOF. In that case a blank Info is
-        ' returned.
+        ' Fields are copied only when the view is at neither EOF nor BOF. Otherwise a blank Info
+        ' is returned.
         If ((Me.DefaultView.EOF = False) _
-            OrElse (Me.DefaultView.BOF <> True)) Then
+            AndAlso (Me.DefaultView.BOF <> True)) Then
 
             objRendimentosExternosREINFInfo.NumRend_ree = Me.NumRend_ree
 

@@ -2875,9 +2875,9 @@ Public MustInherit Class _RequisicaoCompra
   Public Function GetInfoData() As RequisicaoCompraInfo
     GetInfoData = New RequisicaoCompraInfo
 
-    ' An empty set has both BOF and EOF true, and then the returned info keeps all its default
+    ' With no current row BOF or EOF is true, and then the returned info keeps all its default
     ' values. Otherwise the current row is copied.
-    If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+    If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
       GetInfoData.Empresa_ReqComp = Me.Empresa_ReqComp
       GetInfoData.Obra_ReqComp = Me.Obra_ReqComp
       GetInfoData.NumPed_ReqComp = Me.NumPed_ReqComp

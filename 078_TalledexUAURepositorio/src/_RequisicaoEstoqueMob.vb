@@ -2060,9 +2060,9 @@ Public MustInherit Class _RequisicaoEstoqueMob
 
         'O result set não deve estar no fim nem no início
         With Me
-            ' The copy is skipped only when the view is both at EOF and at BOF, which is the case
-            ' for an empty result.
-            If Not .DefaultView.EOF OrElse Not .DefaultView.bof Then
+            ' The copy is skipped when the view is at EOF or at BOF, that is, when there is no
+            ' current row.
+            If Not .DefaultView.EOF AndAlso Not .DefaultView.bof Then
 
 
                 ' Key and required columns are copied with no null check.

@@ -788,16 +788,16 @@ Public MustInherit Class _RequisicaoParametrosProjecao
     End Sub
 
     ''' <summary>
-    ''' The test is false only when the cursor is at both BOF and EOF, that is, when the recordset
-    ''' has no rows. In that case the returned object keeps all its default values.
+    ''' The test is false when the cursor is at BOF or EOF, that is, when the recordset has no
+    ''' current row. In that case the returned object keeps all its default values.
     ''' </summary>
     Public Function GetInfoData() As RequisicaoParametrosProjecaoInfo
 		
         'Declaração de Variaveis
         Dim objRequisicaoParametrosProjecaoInfo As New RequisicaoParametrosProjecaoInfo()
 		
-        'Verifica se o recordset não está vazio
-        If ((Not (Me.DefaultView.EOF)) OrElse ((Not (Me.DefaultView.BOF)))) Then
+        ' Verifica se o recordset possui registro corrente
+        If ((Not (Me.DefaultView.EOF)) AndAlso ((Not (Me.DefaultView.BOF)))) Then
 
             'Populando variavel de retorno
             objRequisicaoParametrosProjecaoInfo.Empresa_rpp = Me.Empresa_rpp

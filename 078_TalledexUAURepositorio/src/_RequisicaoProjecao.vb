@@ -552,9 +552,9 @@ Public MustInherit Class _RequisicaoProjecao
 
 	Public Function GetInfoData() As RequisicaoProjecaoInfo
 		Dim objInfo As RequisicaoProjecaoInfo = New RequisicaoProjecaoInfo
-		' The fields are copied unless both EOF and BOF are true. On an empty recordset, an Info
-		' with default values for every field is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when neither EOF nor BOF is true. With no current row, an
+		' Info with default values for every field is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Empresa_ReqProj = Empresa_ReqProj
 			objInfo.Obra_ReqProj = Obra_ReqProj
 			objInfo.NumPedReq_ReqProj = NumPedReq_ReqProj

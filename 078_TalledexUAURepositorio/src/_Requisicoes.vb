@@ -1573,9 +1573,9 @@ Public MustInherit Class _Requisicoes
     
     Public Function GetInfoData() As RequisicoesInfo
         Dim objInfo As New RequisicoesInfo()
-        ' The fields are copied unless the view is both EOF and BOF, which is the empty-recordset
-        ' case. In that case the returned info keeps its defaults.
-        if (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then 
+        ' The fields are copied only when the view is at neither EOF nor BOF, that is, when there
+        ' is a current row. Otherwise the returned info keeps its defaults.
+        if (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then 
 			objInfo.Empresa_req = Me.Empresa_req
 			objInfo.NumRequisicao_req = Me.NumRequisicao_req
 			' A null column leaves the matching info field unset, not assigned.

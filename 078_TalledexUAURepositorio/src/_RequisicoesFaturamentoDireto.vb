@@ -887,9 +887,9 @@ Public MustInherit Class _RequisicoesFaturamentoDireto
     
         Dim objRequisicoesFaturamentoDiretoInfo AS New RequisicoesFaturamentoDiretoInfo
 
-        ' An empty view has both BOF and EOF set. In that case the info is returned with default
-        ' values, so Num_rfd 0 and Contrato_rfd 0.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' A view with no current row has BOF or EOF set. In that case the info is returned with
+        ' default values, so Num_rfd 0 and Contrato_rfd 0.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
         
             objRequisicoesFaturamentoDiretoInfo.Num_rfd = Me.Num_rfd
             objRequisicoesFaturamentoDiretoInfo.Empresa_rfd = Me.Empresa_rfd

@@ -11,10 +11,10 @@ Partial Public MustInherit Class _Rescisao
     ''' </summary>
     Public Function GetInfoData() As RescisaoInfo
         Dim infoData As New RescisaoInfo
-        ' The block is skipped only when EOF and BOF are both set, which in ADO marks an empty
-        ' recordset. Every field of the returned object then keeps its RescisaoInfo default. The
-        ' check reads the current position and never moves the cursor.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block is skipped when EOF or BOF is set, which in ADO marks that there is no
+        ' current row. Every field of the returned object then keeps its RescisaoInfo default.
+        ' The check reads the current position and never moves the cursor.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' Columns copied without an IsColumnNull check are read through their typed property
             ' even when the row holds NULL. What arrives in the info object then depends on that
@@ -445,7 +445,7 @@ Partial Public MustInherit Class _Rescisao
             End If
         End If
 
-        ' Never returns Nothing. With an empty recordset the caller gets an all-default object.
+        ' Never returns Nothing. With no current row the caller gets an all-default object.
         ' From the result alone it cannot be told apart from a row whose values match those
         ' defaults.
         Return infoData

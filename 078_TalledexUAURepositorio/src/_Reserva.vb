@@ -3934,13 +3934,13 @@ Public MustInherit Class _Reserva
 	'
 	Public Function GetInfoData() As ReservaInfo
 
-		' When the view has no rows, it is at both EOF and BOF, and an unfilled ReservaInfo is
-		' returned. Otherwise the current row is copied, and NULL columns are left at the
+		' When the view has no current row, it is at EOF or BOF, and an unfilled ReservaInfo
+		' is returned. Otherwise the current row is copied, and NULL columns are left at the
 		' ReservaInfo defaults.
 		Dim objInfo As New ReservaInfo
-			' The copy goes ahead if the cursor is either not past the end or not before the
+			' The copy goes ahead only if the cursor is neither past the end nor before the
 			' start.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				objInfo.Empresa_rsv = Me.Empresa_rsv
 				objInfo.NumProd_rsv = Me.NumProd_rsv
 				objInfo.NumPer_rsv = Me.NumPer_rsv

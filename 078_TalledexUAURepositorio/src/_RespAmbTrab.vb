@@ -1313,9 +1313,9 @@ End Sub
 Public Function GetInfoData() As RespAmbTrabInfo
     Dim objRespAmbTrabInfo As New RespAmbTrabInfo()
 
-    ' The fields are copied unless the recordset is empty (both BOF and EOF), in which case an
-    ' info object with default values is returned.
-    If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+    ' The fields are copied only when there is a current row (neither BOF nor EOF); otherwise
+    ' an info object with default values is returned.
+    If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
         objRespAmbTrabInfo.Num_ResAmbTr = Me.Num_ResAmbTr
         objRespAmbTrabInfo.NumExpRFun_ResAmbTr = Me.NumExpRFun_ResAmbTr

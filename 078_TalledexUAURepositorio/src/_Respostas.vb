@@ -379,9 +379,9 @@ Public MustInherit Class _Respostas
     Public Function GetInfoData() As RespostasInfo
         Dim objRespostasInfo As New RespostasInfo
 
-        ' Values are copied unless the view is at both BOF and EOF. In that case the returned
-        ' object keeps its freshly constructed values.
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+        ' Values are copied only when the view is at neither BOF nor EOF. Otherwise the
+        ' returned object keeps its freshly constructed values.
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
             objRespostasInfo.Num_Resp = Me.Num_Resp
             objRespostasInfo.Descr_Resp = Me.Descr_Resp
         End If

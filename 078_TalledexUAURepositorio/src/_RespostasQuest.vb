@@ -1739,9 +1739,9 @@ Public MustInherit Class _RespostasQuest
     Public Function GetInfoData() As RespostasQuestInfo
         Dim objRespostasQuestInfo As New RespostasQuestInfo()
 
-        ' Values are copied unless BOF and EOF are both true, which is the empty-set case. In that
-        ' case the object comes back with default values.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        ' Values are copied only when neither BOF nor EOF is true, that is, when there is a
+        ' current row. Otherwise the object comes back with default values.
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objRespostasQuestInfo.NumPergForm_Resp = NumPergForm_Resp
             objRespostasQuestInfo.NumForm_Resp = NumForm_Resp
             ' When Observ_Resp is null in the row, the info object's Observ_Resp is left

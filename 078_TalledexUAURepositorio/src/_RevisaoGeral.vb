@@ -739,9 +739,9 @@ Public MustInherit Class _RevisaoGeral
 	Public Function GetInfoData() As RevisaoGeralInfo		
 		Dim objRevisaoGeralInfo As New RevisaoGeralInfo()
 		
-		' An empty recordset has both BOF and EOF set. In that case nothing is copied and the
-		' info comes back with its default values.
-		If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then			
+		' A recordset with no current row has BOF or EOF set. In that case nothing is copied
+		' and the info comes back with its default values.
+		If Not (DefaultView.EOF OrElse DefaultView.BOF) Then			
 																
 			With objRevisaoGeralInfo
 							

@@ -766,9 +766,9 @@ Public MustInherit Class _RevisaoInsumo
         Public Function GetInfoData() As RevisaoInsumoInfo
             Dim objRevisaoInsumoInfo As New RevisaoInsumoInfo
 
-            ' When the view is both at EOF and at BOF there is no current row, and the info is
+            ' When the view is at EOF or at BOF there is no current row, and the info is
             ' returned without values copied.
-            If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+            If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
                 objRevisaoInsumoInfo.CodRevGer_RevIns = Me.CodRevGer_RevIns
                 objRevisaoInsumoInfo.CodIns_RevIns = Me.CodIns_RevIns
             End If

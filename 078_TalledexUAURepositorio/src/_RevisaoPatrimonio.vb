@@ -803,10 +803,10 @@ Public MustInherit Class _RevisaoPatrimonio
     ''' </summary>
     Public Function GetInfoData() As RevisaoPatrimonioInfo
         Dim objRevisaoPatrimonioInfo As New RevisaoPatrimonioInfo()
-        ' This test fails only when BOF and EOF are both True, which ADO reports for a
-        ' recordset with no rows. In that case a blank info object is returned with none of
-        ' its fields assigned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This test fails when BOF or EOF is True, which ADO reports for a recordset with
+        ' no current row. In that case a blank info object is returned with none of its
+        ' fields assigned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objRevisaoPatrimonioInfo.NumPat_RevPat = NumPat_RevPat
             objRevisaoPatrimonioInfo.CodRevGer_RevPat = CodRevGer_RevPat

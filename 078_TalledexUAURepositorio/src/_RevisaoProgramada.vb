@@ -1525,10 +1525,10 @@ Public MustInherit Class _RevisaoProgramada
 
 			Dim objRevisaoProgramadaInfo As New RevisaoProgramadaInfo()
 
-			' EOF and BOF both true means there are no rows; the returned Info then keeps all its
+			' EOF or BOF true means there is no current row; the returned Info then keeps all its
 			' default values.
-			If CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF Then
-				' Dataview Vazia
+			If CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF Then
+				' Dataview sem registro corrente
 			Else
 
 				objRevisaoProgramadaInfo.NumPat_RevProg = NumPat_RevProg

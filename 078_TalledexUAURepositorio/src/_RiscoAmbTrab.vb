@@ -676,9 +676,9 @@ Public MustInherit Class _RiscoAmbTrab
 
 	Public Function GetInfoData() As RiscoAmbTrabInfo
 		Dim objRiscoAmbTrabInfo As RiscoAmbTrabInfo = New RiscoAmbTrabInfo()
-		' When the recordset is empty, so that both BOF and EOF are set, the returned object
-		' keeps its default values.
-		If CType(MyBase.DefaultView, UAUADODB.RecordsetClass).EOF = False OrElse CType(MyBase.DefaultView, UAUADODB.RecordsetClass).BOF = False Then
+		' When the recordset has no current row, so that BOF or EOF is set, the returned
+		' object keeps its default values.
+		If CType(MyBase.DefaultView, UAUADODB.RecordsetClass).EOF = False AndAlso CType(MyBase.DefaultView, UAUADODB.RecordsetClass).BOF = False Then
 			objRiscoAmbTrabInfo.CodAmbTr_riscAmbTr = Me.CodAmbTr_riscAmbTr
 			objRiscoAmbTrabInfo.CodTes_riscAmbTr = Me.CodTes_riscAmbTr
 			objRiscoAmbTrabInfo.TipoTabTes_riscAmbTr = Me.TipoTabTes_riscAmbTr

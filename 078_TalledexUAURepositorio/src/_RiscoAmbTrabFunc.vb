@@ -991,9 +991,9 @@ Public MustInherit Class _RiscoAmbTrabFunc
     Public Function GetInfoData() As RiscoAmbTrabFuncInfo
         Dim objRiscoAmbTrabFuncInfo As RiscoAmbTrabFuncInfo = New RiscoAmbTrabFuncInfo()
 
-		' Fields are copied unless the cursor is at both BOF and EOF. With an empty set both are
-		' true, and the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when the cursor is at neither BOF nor EOF. With no current row
+		' one of them is true, and the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 				objRiscoAmbTrabFuncInfo.Num_RiscAmb = Me.Num_RiscAmb
 

@@ -1694,9 +1694,9 @@ Public MustInherit Class _RiscoAmbienteTrabalho
     Public Function GetInfoData() As RiscoAmbienteTrabalhoInfo
 
         Dim objRiscoAmbienteTrabalhoInfo As  RiscoAmbienteTrabalhoInfo = New RiscoAmbienteTrabalhoInfo
-        ' Values are copied unless the cursor is at both BOF and EOF, which is the case for an
-        ' empty set. In that case the returned info keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF  Then
+        ' Values are copied only when the cursor is at neither BOF nor EOF, that is, on a
+        ' current row. Otherwise the returned info keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF  Then
             With objRiscoAmbienteTrabalhoInfo
                 .CodAmbTr_rat = Me.CodAmbTr_rat			
                 .CodTes_rat = Me.CodTes_rat			

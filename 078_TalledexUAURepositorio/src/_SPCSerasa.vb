@@ -1016,7 +1016,7 @@ Public ReadOnly Property Aggregate() As AggregateClause
        Dim objSPCSerasaInfo As SPCSerasaInfo = New SPCSerasaInfo()
 
 'Objeto pode estar sem dados inicialização completa dos dados
-If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
        objSPCSerasaInfo.Num_spc = Me.Num_spc
        objSPCSerasaInfo.Empresa_spc = Me.Empresa_spc
        objSPCSerasaInfo.Obra_spc = Me.Obra_spc

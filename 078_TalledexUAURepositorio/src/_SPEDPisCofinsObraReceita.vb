@@ -467,9 +467,9 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 
     Public Function GetInfoData() As SPEDPisCofinsObraReceitaInfo
         Dim objSPEDPisCofinsObraReceitaInfo As New SPEDPisCofinsObraReceitaInfo
-        ' An empty recordset, where EOF and BOF are both true, yields an info object holding only
+        ' With no current row, where EOF or BOF is true, it yields an info object holding only
         ' default values: 0, Nothing, 0 and 0.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objSPEDPisCofinsObraReceitaInfo.Empresa_spor = Me.Empresa_spor
             objSPEDPisCofinsObraReceitaInfo.Obra_spor = Me.Obra_spor
             objSPEDPisCofinsObraReceitaInfo.CampoParcela_spor = Me.CampoParcela_spor

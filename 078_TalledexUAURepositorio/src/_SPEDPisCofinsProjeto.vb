@@ -804,9 +804,9 @@ Public Function GetInfoData() As SPEDPisCofinsProjetoInfo
 
     objSPEDPisCofinsProjetoInfo = New SPEDPisCofinsProjetoInfo
 
-    ' On an empty recordset, where EOF and BOF are both set, the returned object keeps its
-    ' default key values.
-    If Not DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+    ' With no current row, where EOF or BOF is set, the returned object keeps its default
+    ' key values.
+    If Not DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not DirectCast(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 
         objSPEDPisCofinsProjetoInfo.NumMpprj_spcp = Me.NumMpprj_spcp            
         objSPEDPisCofinsProjetoInfo.NumCspc_spcp = Me.NumCspc_spcp            

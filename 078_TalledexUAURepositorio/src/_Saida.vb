@@ -3012,14 +3012,13 @@ Public MustInherit Class _Saida
     End Sub
 
     ''' <summary>
-    ''' Returns an info object with default values when the recordset is empty, with BOF and EOF
-    ''' both true. Otherwise it copies the current row.
+    ''' Returns an info object with default values when the recordset has no current row, with
+    ''' BOF or EOF true. Otherwise it copies the current row.
     ''' </summary>
     Public Function GetInfoData() As SaidaInfo
         Dim objSaidaInfo As SaidaInfo = New SaidaInfo()
-        ' EOF alone, without BOF, still passes this test, and the copy then reads from the current
-        ' position.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF alone, without BOF, fails this test too, so the copy reads only from a current row.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objSaidaInfo.Empresa_sai = Me.Empresa_sai
             objSaidaInfo.NumSai_sai = Me.NumSai_sai
             objSaidaInfo.Obra_sai = Me.Obra_sai

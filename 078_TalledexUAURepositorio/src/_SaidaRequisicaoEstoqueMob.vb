@@ -1747,9 +1747,9 @@ Public MustInherit Class _SaidaRequisicaoEstoqueMob
 
         Dim info As SaidaRequisicaoEstoqueMobInfo = New SaidaRequisicaoEstoqueMobInfo()
 
-        ' This condition is false only when both EOF and BOF hold, which means the recordset
-        ' has no rows. In that case a default-valued info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' This condition is false when EOF or BOF holds, which means the recordset has no
+        ' current row. In that case a default-valued info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             info.NumReqEst_saitens = Me.NumReqEst_saitens
             info.NumItemReq_saitens = Me.NumItemReq_saitens
             info.NumSaiReqEst_saitens = Me.NumSaiReqEst_saitens

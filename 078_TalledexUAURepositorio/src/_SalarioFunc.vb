@@ -1109,14 +1109,14 @@ Public MustInherit Class _SalarioFunc
 	End Sub
 
 	''' <summary>
-	''' Returns an empty SalarioFuncInfo only when EOF and BOF are both true, which means no rows
-	''' are loaded. Otherwise it copies the current row.
+	''' Returns an empty SalarioFuncInfo when EOF or BOF is true, which means there is no current
+	''' row. Otherwise it copies the current row.
 	''' </summary>
 	Public Function GetInfoData() As SalarioFuncInfo
 
 		Dim obj As New SalarioFuncInfo()
 
-		If DefaultView.EOF = False OrElse DefaultView.BOF = False Then
+		If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
 
 			obj.CodPes_SalF = Me.CodPes_SalF
 			obj.Num_SalF = Me.Num_SalF

@@ -1254,10 +1254,9 @@ Public MustInherit Class _SecuritizacaoCAP
 	''' </summary>
 	Public Function GetInfoData() As SecuritizacaoCAPInfo
 		Dim objInfo As SecuritizacaoCAPInfo = New SecuritizacaoCAPInfo()
-		' The copy is skipped only when EOF and BOF are both true, which is the
-		' empty-recordset case. The caller then gets a new SecuritizacaoCAPInfo with nothing
-		' set.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The copy is skipped when EOF or BOF is true, that is, when there is no current
+		' row. The caller then gets a new SecuritizacaoCAPInfo with nothing set.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			' The key is copied without a null check; each amount is copied only when its
 			' column is not NULL.
 			objInfo.NumSec_sca = NumSec_sca

@@ -621,14 +621,14 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 #End Region
 
 	''' <summary>
-	''' Copies the current row into a new info object. When the view has both EOF and BOF set, as on
-	''' an empty view, the returned object is unfilled rather than Nothing.
+	''' Copies the current row into a new info object. When the view has EOF or BOF set, so that
+	''' there is no current row, the returned object is unfilled rather than Nothing.
 	''' </summary>
 	Public Function GetInfoData() As SecuritizacaoContratoInfo
 
         Dim objSecuritizacaoContratoInfoData As New SecuritizacaoContratoInfo()
 
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             ' The key is always copied, since it is never null.
             objSecuritizacaoContratoInfoData.Num_sec = Num_sec

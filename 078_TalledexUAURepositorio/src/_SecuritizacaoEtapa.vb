@@ -702,9 +702,9 @@ Public MustInherit Class _SecuritizacaoEtapa
 	Public Function GetInfoData() As SecuritizacaoEtapaInfo
 		Dim obj As New SecuritizacaoEtapaInfo()
 		
-		' The block is skipped only when the view is at both BOF and EOF, which means it holds no
-		' rows. In that case an unfilled SecuritizacaoEtapaInfo is returned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The block is skipped when the view is at BOF or EOF, which means it has no current row.
+		' In that case an unfilled SecuritizacaoEtapaInfo is returned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			obj.NumBloco_SecEt = Me.NumBloco_SecEt
 			obj.NumCat_SecEt = Me.NumCat_SecEt
 			' When the column is null, obj's NumCatTAC_SecEt is left unassigned. The same holds

@@ -808,7 +808,7 @@ Public MustInherit Class _SecuritizacaoParcelaVenda
 		Dim info As SecuritizacaoParcelaVendaInfo = New SecuritizacaoParcelaVendaInfo()
 
 		'Existe dados a retornar
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF then
 			info.Num_parven = Me.Num_parven
 			info.NumSec_parven = Me.NumSec_parven
 			info.Empresa_parven = Me.Empresa_parven

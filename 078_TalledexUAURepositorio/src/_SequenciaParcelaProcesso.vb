@@ -1317,10 +1317,10 @@ Public MustInherit Class _SequenciaParcelaProcesso
 	
 		Dim objSequenciaParcelaProcessoInfo As New SequenciaParcelaProcessoInfo
 
-		' The fields are copied unless the view is at both BOF and EOF, which is the case for an
-		' empty recordset. The returned object then keeps its default values: 0 for the numbers
-		' and Nothing for Obra_pps.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise the returned object keeps its default values: 0 for the
+		' numbers and Nothing for Obra_pps.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objSequenciaParcelaProcessoInfo.[Empresa_pps]= Me.[Empresa_pps] 
 			objSequenciaParcelaProcessoInfo.[Obra_pps]= Me.[Obra_pps] 

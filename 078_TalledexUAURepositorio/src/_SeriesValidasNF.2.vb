@@ -198,9 +198,9 @@ Partial Public Class _SeriesValidasNF
 
         Dim obj As SeriesValidasNFInfo = New SeriesValidasNFInfo()
 
-        ' An empty view, where both EOF and BOF are set, returns an info object with no fields
-        ' copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' With no current row, where EOF or BOF is set, it returns an info object with no
+        ' fields copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             obj.Serie_sv = Me.Serie_sv
             If Me.IsColumnNull("Icms_sv") Then

@@ -1174,9 +1174,9 @@ Public MustInherit Class _ServItemManut
 			
 			Dim objServItemManutInfo As New ServItemManutInfo()
 			
-			' This is false only when EOF and BOF are both set, which means no row is current. In
-			' that case a blank info object is returned.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' This is false when EOF or BOF is set, which means no row is current. In that case a
+			' blank info object is returned.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			    objServItemManutInfo.CodPes_ServMnt = Me.CodPes_ServMnt 
 			    objServItemManutInfo.NumItem_ServMnt = Me.NumItem_ServMnt 
 			    objServItemManutInfo.NumMnt_ServMnt = Me.NumMnt_ServMnt 

@@ -1080,8 +1080,8 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 	''' </summary>
 	Public Function GetInfoData() As ServicoFechadoInfo
 		Dim objServicoFechadoInfo As New ServicoFechadoInfo()
-		' The info object is left with its defaults only when both BOF and EOF are true.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The info object is left with its defaults when BOF or EOF is true.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objServicoFechadoInfo.Num_sf = Me.Num_sf
 			objServicoFechadoInfo.Empresa_sf = Me.Empresa_sf 
 			objServicoFechadoInfo.Obra_sf = Me.Obra_sf 

@@ -785,9 +785,9 @@ Public MustInherit Class _ServicosTipologiaProducao
     Public Function GetInfoData() As ServicosTipologiaProducaoInfo
         Dim objServicosTipologiaProducaoInfo As ServicosTipologiaProducaoInfo = New ServicosTipologiaProducaoInfo()
         
-        ' A blank info comes back only when the view is at both BOF and EOF, as with no rows.
-        ' Otherwise the current row's values are copied.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' A blank info comes back when the view is at BOF or EOF, that is, when there is no
+        ' current row. Otherwise the current row's values are copied.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objServicosTipologiaProducaoInfo.Num_stp = Me.Num_stp
             objServicosTipologiaProducaoInfo.Obra_stp = Me.Obra_stp
             objServicosTipologiaProducaoInfo.Empresa_stp = Me.Empresa_stp

@@ -7,13 +7,13 @@ Partial Public MustInherit Class _SetViabilidade
     ''' SetViabilidadeInfo.
     ''' </summary>
     Public Function GetInfoData() As SetViabilidadeInfo
-        ' Created before the row check so the empty case still has an object to return.
+        ' Created before the row check so the no-row case still has an object to return.
         Dim info As New SetViabilidadeInfo
 
-        ' The copy is skipped only when both EOF and BOF are true, which in ADO means the
-        ' recordset holds no rows. The CType casts throw InvalidCastException if DefaultView is
-        ' not a UAUADODB.RecordsetClass, so this method assumes the entity is backed by one.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The copy is skipped when EOF or BOF is true, which in ADO means the recordset has no
+        ' current row. The CType casts throw InvalidCastException if DefaultView is not a
+        ' UAUADODB.RecordsetClass, so this method assumes the entity is backed by one.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             ' Fields up to UsrCad_Set are copied without an IsColumnNull guard. Any of them left
             ' null in the row reaches the typed property as is.
             info.Num_Set = Num_Set
@@ -183,8 +183,8 @@ Partial Public MustInherit Class _SetViabilidade
                 info.CategAdmPerFisica_Set = CategAdmPerFisica_Set
             End If
         End If
-        ' Reached both with a filled object and, for an empty recordset, with one left at its
-        ' defaults.
+        ' Reached both with a filled object and, when there is no current row, with one left
+        ' at its defaults.
         Return info
     End Function
 

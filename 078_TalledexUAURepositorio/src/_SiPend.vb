@@ -2448,9 +2448,9 @@ Public MustInherit Class _SiPend
 	''' </summary>
 	Public Function GetInfoData() as SiPendInfo 
 		Dim objSiPendInfo As SiPendInfo = new SiPendInfo()
-		' Both EOF and BOF mean an empty recordset; in that case an info with every field at
+		' EOF or BOF means there is no current row; in that case an info with every field at
 		' its default is returned.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then 
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then 
 			objSiPendInfo.Empresa_si = Me.Empresa_si
 			objSiPendInfo.Obra_si = Me.Obra_si
 			objSiPendInfo.Ins_si = Me.Ins_si

@@ -968,15 +968,15 @@ Public MustInherit Class _SiSaida
         End Try
         End Sub
     ''' <summary>
-    ''' Copies the current row into a new info object. The fields are read unless both BOF and EOF
-    ''' are true, which is the ADO state for an empty recordset. In that case an info object with
-    ''' default values is returned.
+    ''' Copies the current row into a new info object. The fields are read only when neither BOF
+    ''' nor EOF is true; ADO sets one of them when there is no current row. Otherwise an info
+    ''' object with default values is returned.
     ''' </summary>
     Public Function GetInfoData() As SiSaidaInfo
 		Dim objInfo As New SiSaidaInfo()
-        ' Both flags must be true to skip the copy, so a cursor that is at only one end still goes
-        ' through the property reads.
-        If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then 
+        ' Both flags must be false for the copy to run, so a cursor at either end skips the
+        ' property reads.
+        If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then 
             objInfo.Num_sisai = Me.Num_sisai
             objInfo.Empresa_sisai = Me.Empresa_sisai
             objInfo.Obra_sisai = Me.Obra_sisai

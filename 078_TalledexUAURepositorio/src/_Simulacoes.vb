@@ -2387,14 +2387,14 @@ Public MustInherit Class _Simulacoes
 		End Sub		
 		
 		''' <summary>
-		''' Copies the current row into a new SimulacoesInfo. With no rows, where EOF and BOF are
-		''' both true, the info is returned with no column assigned.
+		''' Copies the current row into a new SimulacoesInfo. With no current row, where EOF or
+		''' BOF is true, the info is returned with no column assigned.
 		''' </summary>
 		Public Function GetInfoData() as SimulacoesInfo
 		
 		Dim objSimulacoesInfo As New SimulacoesInfo()
 		
-		If MyBase.DefaultView.EOF AndAlso MyBase.DefaultView.BOF Then 
+		If MyBase.DefaultView.EOF OrElse MyBase.DefaultView.BOF Then 
 			Return objSimulacoesInfo
 		End If	
 		

@@ -1109,9 +1109,9 @@ Public MustInherit Class _SimulacoesConf
     Public Function GetInfoData() As SimulacoesConfInfo
         Dim objSimulacoesConfInfo As SimulacoesConfInfo = New SimulacoesConfInfo
 
-        ' Fields are copied when either EOF or BOF is False. Columns that are null in the row are
-        ' not copied, so the returned Info keeps its own default for them.
-        If (DefaultView.EOF = False) OrElse (DefaultView.BOF = False) Then
+        ' Fields are copied only when both EOF and BOF are False. Columns that are null in the
+        ' row are not copied, so the returned Info keeps its own default for them.
+        If (DefaultView.EOF = False) AndAlso (DefaultView.BOF = False) Then
  			objSimulacoesConfInfo.Empresa_Smlc = Me.Empresa_Smlc
 			objSimulacoesConfInfo.ObraCot_Smlc = Me.ObraCot_Smlc
 			objSimulacoesConfInfo.Numero_Smlc = Me.Numero_Smlc

@@ -477,9 +477,9 @@ Public MustInherit Class _SimulacoesGeral
 	
 	Public Function GetInfoData() As SimulacoesGeralInfo
 		Dim objSimulacoesGeralInfo  As New SimulacoesGeralInfo()
-		' Fields are copied unless the cursor is at both BOF and EOF, which is the case for an
-		' empty set. In that case the returned object keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when the cursor is at neither BOF nor EOF, that is, on a
+		' current row. Otherwise the returned object keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objSimulacoesGeralInfo.NumCotG_SmlG = Me.NumCotG_SmlG
 			objSimulacoesGeralInfo.UsrCad_SmlG = Me.UsrCad_SmlG
 			objSimulacoesGeralInfo.DataCad_SmlG = Me.DataCad_SmlG

@@ -198,13 +198,13 @@ ByVal Tipo_SindCont As Byte)
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. An empty record set (both BOF and EOF)
+    ''' Copies the current row into a new info object. With no current row (BOF or EOF) it
     ''' returns it with nothing copied, and NULL alteration columns stay unset.
     ''' </summary>
     Public Function GetInfoData() As SindContribuicaoInfo
         Dim objSindContribuicaoInfo As New SindContribuicaoInfo
 
-        If ((Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF)) Then
+        If ((Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)) Then
             objSindContribuicaoInfo.CodPes_SindCont = Me.CodPes_SindCont
             objSindContribuicaoInfo.Tipo_SindCont = Me.Tipo_SindCont
             objSindContribuicaoInfo.CodProvDesc_SindCont = Me.CodProvDesc_SindCont

@@ -202,10 +202,10 @@ Partial Public MustInherit Class _SindProvDesc
 
         Dim SindProvDescInfo As SindProvDescInfo = New SindProvDescInfo()
 
-        ' This is true unless the recordset is both BOF and EOF, which means empty; in that case
-        ' an info with no values set is returned. Nullable columns that are null are left unset in
-        ' the info.
-        If (Not Me.DefaultView.EOF) OrElse Not Me.DefaultView.BOF Then
+        ' This is true only when the recordset is at neither BOF nor EOF, that is, when there is a
+        ' current row; otherwise an info with no values set is returned. Nullable columns that are
+        ' null are left unset in the info.
+        If (Not Me.DefaultView.EOF) AndAlso Not Me.DefaultView.BOF Then
 			SindProvDescInfo.CodPes_SindAd= Me.CodPes_SindAd
 			SindProvDescInfo.CodProvDesc_SindAd= Me.CodProvDesc_SindAd
 			If MyBase.IsColumnNull("CodPrDesAcum_SindAd") Then

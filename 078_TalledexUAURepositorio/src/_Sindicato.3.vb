@@ -616,9 +616,9 @@ Partial Public MustInherit Class _Sindicato
 
     Public Function GetInfoData() As SindicatoInfo
         Dim objSindicatoInfo As New SindicatoInfo
-        ' EOF and BOF together mean there is no current row. In that case a new, unfilled info
-        ' object is returned.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        ' EOF or BOF means there is no current row. In that case a new, unfilled info object
+        ' is returned.
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objSindicatoInfo
         End If
 

@@ -652,8 +652,8 @@ Public MustInherit Class _SituacaoFunc
 	Public Function GetInfoData() As SituacaoFuncInfo
 
 		Dim objSituacaoFuncInfo As New SituacaoFuncInfo 
-		' EOF and BOF together mean no rows. An empty info object is returned then, not an error.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		' EOF or BOF means no current row. An empty info object is returned then, not an error.
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 			Return objSituacaoFuncInfo
 		End If
 

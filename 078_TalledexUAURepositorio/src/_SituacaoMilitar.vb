@@ -813,9 +813,9 @@ Public MustInherit Class _SituacaoMilitar
     Public Function GetInfoData() As SituacaoMilitarInfo       
         Dim objSituacaoMilitarInfo As New SituacaoMilitarInfo
 
-        ' The row is read unless EOF and BOF are both true, which is the empty recordset case.
-        ' Otherwise an empty SituacaoMilitarInfo is returned.
-        If (DirectCast(Me.DefaultView, RecordsetClass).EOF = False OrElse DirectCast(Me.DefaultView, RecordsetClass).BOF = False) Then
+        ' The row is read only when neither EOF nor BOF is true, that is, when there is a
+        ' current row. Otherwise an empty SituacaoMilitarInfo is returned.
+        If (DirectCast(Me.DefaultView, RecordsetClass).EOF = False AndAlso DirectCast(Me.DefaultView, RecordsetClass).BOF = False) Then
             objSituacaoMilitarInfo.Codigo_SitM = Me.Codigo_SitM
 
             ' When the column is null, the returned info's description is left unset.

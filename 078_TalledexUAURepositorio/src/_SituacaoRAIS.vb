@@ -583,8 +583,9 @@ Public MustInherit Class _SituacaoRAIS
 
     Public Function GetInfoData () As SituacaoRAISInfo
         Dim objSituacaoRAISInfo As SituacaoRAISInfo = New SituacaoRAISInfo()
-        ' EOF and BOF both true means no rows. Then an info object with no values set is returned.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then        
+        ' EOF or BOF true means no current row. Then an info object with no values set is
+        ' returned.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then        
             objSituacaoRAISInfo.Codigo_SitR = Me.Codigo_SitR
             ' When the description is null it is not copied, so the returned object keeps its
             ' default for that column.

@@ -1611,9 +1611,10 @@ Public MustInherit Class _SituacaoTributaria
 		Dim objInfo As New SituacaoTributariaInfo()
 
 
-		' The fields are copied unless BOF and EOF are both true, which ADO reports for an
-		' empty recordset; in that case the info comes back with its default values.
-		If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+		' The fields are copied only when neither BOF nor EOF is true; ADO sets one of
+		' them when there is no current row, and then the info comes back with its default
+		' values.
+		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			objInfo.Num_st = Me.Num_st
 			objInfo.Codigo_st = Me.Codigo_st

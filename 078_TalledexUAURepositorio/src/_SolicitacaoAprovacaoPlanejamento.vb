@@ -2729,9 +2729,10 @@ Public MustInherit Class _SolicitacaoAprovacaoPlanejamento
 
 		Dim objSolicitacaoAprovacaoPlanejamentoInfo As New SolicitacaoAprovacaoPlanejamentoInfo()
 		
-		' The guard fails only when the view is both EOF and BOF, which is the empty case. An
-		' empty view therefore returns a new info with all properties at their defaults.
-		If (Not DefaultView.EOF) OrElse (Not DefaultView.BOF) Then
+		' The guard fails when the view is at EOF or BOF, that is, when there is no current
+		' row. Such a view therefore returns a new info with all properties at their
+		' defaults.
+		If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
 			
 			' The non-nullable columns are copied straight across. Nullable columns are copied
 			' only when the row holds a value, so a null column leaves the info property unset.

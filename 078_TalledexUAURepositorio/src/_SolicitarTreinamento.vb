@@ -3638,10 +3638,10 @@ End Class
 
         Dim objSolicitarTreinamentoInfo As SolicitarTreinamentoInfo = New SolicitarTreinamentoInfo()
 
-        ' The copy is skipped only when EOF and BOF are both true, which ADO reports for an empty
-        ' recordset. In that case the returned info holds only the defaults of a new
+        ' The copy is skipped when EOF or BOF is true, which ADO reports when there is no current
+        ' row. In that case the returned info holds only the defaults of a new
         ' SolicitarTreinamentoInfo.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objSolicitarTreinamentoInfo.Emp_SolTre = Me.Emp_SolTre
             objSolicitarTreinamentoInfo.Num_SolTre = Me.Num_SolTre
             ' A null column is not copied, so the info keeps its own default for that column, and

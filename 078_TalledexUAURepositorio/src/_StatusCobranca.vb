@@ -1222,9 +1222,9 @@ Public MustInherit Class _StatusCobranca
 	
 	Public Function GetInfoData() as StatusCobrancaInfo 
 		Dim info as StatusCobrancaInfo = New StatusCobrancaInfo()
-		' EOF together with BOF means there are no rows, so a default info is returned instead
-		' of reading fields.
-		If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		' EOF or BOF means there is no current row, so a default info is returned instead of
+		' reading fields.
+		If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			Return info
 		End If
 		info.Codigo_stc = Me.Codigo_stc

@@ -691,9 +691,9 @@ Public MustInherit Class _StatusEscritura
     Public Function GetInfoData() As StatusEscrituraInfo
         Dim objStatusEscrituraInfo As New StatusEscrituraInfo
 
-        ' The values are skipped only when EOF and BOF both hold, which is when the view has
-        ' no rows. In that case a StatusEscrituraInfo with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The values are skipped when EOF or BOF holds, which is when the view has no
+        ' current row. In that case a StatusEscrituraInfo with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objStatusEscrituraInfo.Codigo_ste = Me.Codigo_ste
 

@@ -551,9 +551,9 @@ Public MustInherit Class _SubGrupoPatrimonio
 
         Dim objInfo As SubGrupoPatrimonioInfo = New SubGrupoPatrimonioInfo
 
-        ' Fields are copied unless the cursor is at both EOF and BOF. When they are not
+        ' Fields are copied only when the cursor is at neither EOF nor BOF. When they are not
         ' copied, the returned object keeps its default values instead of the method throwing.
-        If ((Not Me.DefaultView.EOF) OrElse Not Me.DefaultView.BOF) Then
+        If ((Not Me.DefaultView.EOF) AndAlso Not Me.DefaultView.BOF) Then
             objInfo.Codigo_SubGrPat = Me.Codigo_SubGrPat
             objInfo.Descricao_SubGrPat = Me.Descricao_SubGrPat
             objInfo.DataAlt_SubGrPat = Me.DataAlt_SubGrPat

@@ -769,13 +769,13 @@ Private arm As TabAjusteApuracaoICMSColumnNames
 #End Region
 
     ''' <summary>
-    ''' Copies the current row into a new Info. The test skips the copy only when the view is both
-    ''' EOF and BOF, that is, when it holds no rows. In that case the Info comes back with default
+    ''' Copies the current row into a new Info. The test skips the copy when the view is at EOF or
+    ''' BOF, that is, when it has no current row. In that case the Info comes back with default
     ''' values.
     ''' </summary>
     Public Function GetInfoData() As TabAjusteApuracaoICMSInfo
         Dim objTabAjusteApuracaoICMSInfo As New TabAjusteApuracaoICMSInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTabAjusteApuracaoICMSInfo.Codigo_taai = Codigo_taai
             objTabAjusteApuracaoICMSInfo.Descricao_taai = Descricao_taai
             objTabAjusteApuracaoICMSInfo.TipoAjuste_taai = TipoAjuste_taai

@@ -981,10 +981,10 @@ Public MustInherit Class _TabBeneficioFiscalICMS
 
         Dim objTabBeneficioFiscalICMSInfo As TabBeneficioFiscalICMSInfo = New TabBeneficioFiscalICMSInfo
 
-        ' Fields are copied unless EOF and BOF are both set, which is how an empty recordset
-        ' reports itself. In that case the Info comes back with its default values, so callers
-        ' cannot tell it apart from a blank row.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when neither EOF nor BOF is set; one of them is set when
+        ' there is no current row. In that case the Info comes back with its default values,
+        ' so callers cannot tell it apart from a blank row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTabBeneficioFiscalICMSInfo.Codigo_tbfi = Me.Codigo_tbfi
             objTabBeneficioFiscalICMSInfo.Descricao_tbfi = Me.Descricao_tbfi
             objTabBeneficioFiscalICMSInfo.DispositivoLegal_tbfi = Me.DispositivoLegal_tbfi

@@ -607,7 +607,7 @@ Public MustInherit Class _TabCEST
         Dim objTabCEST As New TabCESTInfo
 
         'Verificar se consulta retornou alguma linha
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             'Pegar dados do RecordSet 
 

@@ -996,12 +996,12 @@ Public MustInherit Class _TabCodigoESocial
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. When the set is empty, BOF and EOF are both true and
+    ''' Copies the current row into a new info. When there is no current row, BOF or EOF is true and
     ''' the info comes back with default values.
     ''' </summary>
     Public Function GetInfoData() As TabCodigoESocialInfo
         Dim info As New TabCodigoESocialInfo()
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             info.Num_tces = Me.Num_tces
             info.Tipo_tces = Me.Tipo_tces
             info.CodESocial_tces = Me.CodESocial_tces

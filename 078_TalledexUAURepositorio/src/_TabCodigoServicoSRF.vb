@@ -1165,9 +1165,9 @@ Public MustInherit Class _TabCodigoServicoSRF
 	Public Function GetInfoData() As TabCodigoServicoSRFInfo
 		Dim objTabCodigoServicoSRFInfo As New TabCodigoServicoSRFInfo()
 		
-		' The test fails only when both BOF and EOF are set, which is an empty recordset. The info
+		' The test fails when BOF or EOF is set, that is, when there is no current row. The info
 		' is then returned with default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objTabCodigoServicoSRFInfo.Codigo_csrf = Me.Codigo_csrf
 			objTabCodigoServicoSRFInfo.Descr_csrf = Me.Descr_csrf
 			objTabCodigoServicoSRFInfo.AtInat_csrf = Me.AtInat_csrf

@@ -1285,7 +1285,7 @@ Public MustInherit Class _TabCodigoTributacaoNacional
 
         Dim objTabCodigoTributacaoNacionalInfo As New TabCodigoTributacaoNacionalInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTabCodigoTributacaoNacionalInfo.Codigo_tctn = Me.Codigo_tctn
             objTabCodigoTributacaoNacionalInfo.Descr_tctn = Me.Descr_tctn
             objTabCodigoTributacaoNacionalInfo.AtInat_tctn = Me.AtInat_tctn

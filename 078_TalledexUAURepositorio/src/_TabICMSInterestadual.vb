@@ -1237,9 +1237,9 @@ Public MustInherit Class _TabICMSInterestadual
 
 		Dim objTabICMSInterestadualInfo As New TabICMSInterestadualInfo()
 
-		' The fields are copied unless the view is at both BOF and EOF, as with an empty set. In
-		' that case an info with unset fields is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise an info with unset fields is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objTabICMSInterestadualInfo.CodNacao_ticms = Me.CodNacao_ticms
 

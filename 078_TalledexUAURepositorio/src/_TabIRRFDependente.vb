@@ -531,9 +531,9 @@ Public MustInherit Class _TabIRRFDependente
     Public Function GetInfoData() As TabIRRFDependenteInfo
 
         Dim objTabIRRFDependenteInfo As New TabIRRFDependenteInfo()
-        ' The fields are copied unless the cursor is at both BOF and EOF, which happens with
-        ' an empty recordset. In that case the returned object keeps its default values.
-        If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+        ' The fields are copied only when the cursor is at neither BOF nor EOF, that is, on
+        ' a current row. Otherwise the returned object keeps its default values.
+        If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
             objTabIRRFDependenteInfo.DataInicioVig_IRDep = Me.DataInicioVig_IRDep
             objTabIRRFDependenteInfo.ValorDesc_IRDep = Me.ValorDesc_IRDep
         End If

@@ -1248,9 +1248,9 @@ End Function
 	
 		Dim objInfoGet As New TabIRRFReducaoInfo()
 		
-		' EOF and BOF together mean the recordset has no rows. In that case the returned info
+		' EOF or BOF means the recordset has no current row. In that case the returned info
 		' keeps its default values instead of reading from a missing row.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			
 		objInfoGet.DataInicioVig_IRRed = Me.DataInicioVig_IRRed
 		

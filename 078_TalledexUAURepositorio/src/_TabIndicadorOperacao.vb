@@ -634,9 +634,9 @@ Public MustInherit Class _TabIndicadorOperacao
 
         Dim objTabIndicadorOperacaoInfo As New TabIndicadorOperacaoInfo
 
-        ' The fields are copied unless the view is both at EOF and at BOF. In that case a
+        ' The fields are copied only when the view is at neither EOF nor BOF. Otherwise a
         ' TabIndicadorOperacaoInfo with default values is returned, never Nothing.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objTabIndicadorOperacaoInfo.Codigo_tiop = Me.Codigo_tiop
             objTabIndicadorOperacaoInfo.Descr_tiop = Me.Descr_tiop

@@ -991,10 +991,10 @@ Public MustInherit Class _TabNBS
 
     Public Function GetInfoData() As TabNBSInfo
         Dim objTabNBSInfo As TabNBSInfo = New TabNBSInfo
-        ' A new info object with default field values is returned only when the cursor is at both
-        ' BOF and EOF, which is the state of an empty set. In every other state the current row's
-        ' values are copied.
-        If ((Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF))) Then
+        ' A new info object with default field values is returned when the cursor is at BOF or
+        ' EOF, that is, when there is no current row. When there is a current row its values are
+        ' copied.
+        If ((Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF))) Then
             objTabNBSInfo.Codigo_nbs = Me.Codigo_nbs
             objTabNBSInfo.Descr_nbs = Me.Descr_nbs
             objTabNBSInfo.AtInat_nbs = Me.AtInat_nbs

@@ -209,9 +209,9 @@ Partial Class _TabNCM
        Public Function GetInfoData() As TabNCMInfo
            Dim objTabNCMInfo As New TabNCMInfo()
 
-           ' Fields are copied unless the view is at both BOF and EOF, as when no rows are
-           ' loaded. In that case the returned info keeps its defaults.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' Fields are copied only when there is a current row, that is, when the view is
+           ' at neither BOF nor EOF. Otherwise the returned info keeps its defaults.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                objTabNCMInfo.Codigo_ncm = Me.Codigo_ncm
                objTabNCMInfo.Descr_ncm = Me.Descr_ncm
                objTabNCMInfo.AtInat_ncm = Me.AtInat_ncm

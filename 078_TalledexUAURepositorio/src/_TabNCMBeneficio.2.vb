@@ -177,9 +177,9 @@ Partial Public MustInherit Class _TabNCMBeneficio
     Public Function GetInfoData() As TabNCMBeneficioInfo
         Dim objTabNCMBeneficioInfo As New TabNCMBeneficioInfo
 
-        ' An empty recordset, with both EOF and BOF set, returns an info object with no values
-        ' filled in.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)
+        ' With no current row, where EOF or BOF is set, it returns an info object with no
+        ' values filled in.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)
 
             objTabNCMBeneficioInfo.Num_ncmb = Me.Num_ncmb
 

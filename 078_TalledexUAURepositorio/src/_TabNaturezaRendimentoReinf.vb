@@ -1006,9 +1006,10 @@ Public MustInherit Class _TabNaturezaRendimentoReinf
 
 	Public Function GetInfoData() As TabNaturezaRendimentoReinfInfo
 		Dim info As New TabNaturezaRendimentoReinfInfo()
-		' The fields are read unless the recordset is both BOF and EOF, which is the empty
-		' case. On an empty recordset a new info with default values is returned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The fields are read only when there is a current row, that is, when the
+		' recordset is at neither BOF nor EOF. Otherwise a new info with default values is
+		' returned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			info.Codigo_tnrr = Codigo_tnrr
 			info.Descr_tnrr = Descr_tnrr
 			info.AtInat_tnrr = AtInat_tnrr

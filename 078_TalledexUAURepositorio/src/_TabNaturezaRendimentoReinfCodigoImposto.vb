@@ -1136,14 +1136,14 @@ objTabNaturezaRendimentoReinfCodigoImpostoInfo.NumCimp_tnrci = NumCimp_tnrci
     End Sub
 
 ''' <summary>
-''' On an empty result, where both EOF and BOF are true, this returns a new object with
+''' With no current row, where EOF or BOF is true, this returns a new object with
 ''' default values rather than Nothing. Otherwise it copies the current row.
 ''' </summary>
 Public Function GetInfoData() As TabNaturezaRendimentoReinfCodigoImpostoInfo
 
   Dim objTabNaturezaRendimentoReinfCodigoImpostoInfo As New TabNaturezaRendimentoReinfCodigoImpostoInfo
 
-  If DefaultView.EOF AndAlso DefaultView.BOF Then
+  If DefaultView.EOF OrElse DefaultView.BOF Then
    Return objTabNaturezaRendimentoReinfCodigoImpostoInfo
   End If
 

@@ -365,8 +365,8 @@ Public MustInherit Class _TabObservacaoLancFiscal
     Public Function GetInfoData() As TabObservacaoLancFiscalInfo
         Dim objTabObservacaoLancFiscal As TabObservacaoLancFiscalInfo
         objTabObservacaoLancFiscal = New TabObservacaoLancFiscalInfo()
-        'Não retorna valores se estiver vazio
-        If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        'Não retorna valores se não houver registro corrente
+        If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             Return objTabObservacaoLancFiscal
         End If
         objTabObservacaoLancFiscal.Codigo_tolf = Me.Codigo_tolf

@@ -1073,9 +1073,9 @@ Public MustInherit Class _TabOutrasInformacoesNF
 #Region " Metodo InfoData "
 		Public Function GetInfoData ( ) As TabOutrasInformacoesNFInfo
 			Dim objTabOutrasInformacoesNFInfo As New TabOutrasInformacoesNFInfo
-			' EOF and BOF are both true only when the row set is empty. In that case the info is
-			' returned with default values, never Nothing.
-			If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+			' EOF or BOF is true when there is no current row. In that case the info is returned
+			' with default values, never Nothing.
+			If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 				objTabOutrasInformacoesNFInfo.Num_toinf = Num_toinf
 				objTabOutrasInformacoesNFInfo.Descr_toinf = Descr_toinf
 				objTabOutrasInformacoesNFInfo.Mensagem_toinf = Mensagem_toinf

@@ -830,9 +830,9 @@ Public MustInherit Class _TabRet
 
         Dim objTabRetInfo As New TabRetInfo
 
-        ' Values are copied only when the view is not at both BOF and EOF; an empty set yields a
-        ' TabRetInfo with default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Values are copied only when the view is at neither BOF nor EOF; with no current row it
+        ' yields a TabRetInfo with default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTabRetInfo.Num_ret = Me.Num_ret
             objTabRetInfo.Descr_ret = Me.Descr_ret
         End If

@@ -1125,9 +1125,9 @@ Public MustInherit Class _TabTipoServicoReinf
     
     Public Function GetInfoData() As TabTipoServicoReinfInfo
         Dim objTabTipoServicoReinfInfo As TabTipoServicoReinfInfo = New TabTipoServicoReinfInfo
-        ' Fields are copied unless the view is at both BOF and EOF, which in ADO means it
-        ' holds no rows. An empty set returns an Info with default values.
-        If (Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF)) Then
+        ' Fields are copied only when there is a current row, that is, when the view is
+        ' at neither BOF nor EOF. Otherwise an Info with default values is returned.
+        If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
             objTabTipoServicoReinfInfo.Codigo_ttsr = Me.Codigo_ttsr
             objTabTipoServicoReinfInfo.Descr_ttsr = Me.Descr_ttsr
             objTabTipoServicoReinfInfo.UsrCad_ttsr = Me.UsrCad_ttsr

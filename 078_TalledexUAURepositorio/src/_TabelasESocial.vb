@@ -924,13 +924,13 @@ Public MustInherit Class _TabelasESocial
     End Sub
 
     ''' <summary>
-    ''' Fields are copied only when the cursor is not at both BOF and EOF, the state ADO reports for
-    ''' an empty recordset. Otherwise an info object holding default values is returned.
+    ''' Fields are copied only when the cursor is at neither BOF nor EOF; ADO sets one of them when
+    ''' there is no current row. Otherwise an info object holding default values is returned.
     ''' </summary>
     Public Function GetInfoData() As TabelasESocialInfo
 
         Dim data As New TabelasESocialInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             data.Codigo_tes = Me.Codigo_tes
             data.TipoTabela_tes = Me.TipoTabela_tes
             data.Descricao_tes = Me.Descricao_tes

@@ -666,9 +666,9 @@ Public MustInherit Class _TarefaAcServicoFunc
     ''' </summary>
     Public Function GetInfoData() As TarefaAcServicoFuncInfo
         Dim objTarefaAcServicoFuncInfo As New TarefaAcServicoFuncInfo()
-        ' EOF and BOF together mean the set has no rows. In that case the new object is
+        ' EOF or BOF means the set has no current row. In that case the new object is
         ' returned with none of its fields assigned.
-        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+        If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
 
             objTarefaAcServicoFuncInfo.Empresa_tac = Empresa_tac
             objTarefaAcServicoFuncInfo.Obra_tac = Obra_tac

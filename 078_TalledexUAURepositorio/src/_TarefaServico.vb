@@ -1117,9 +1117,9 @@ Public MustInherit Class _TarefaServico
 
 		Dim objTarefaServicoInfo As New TarefaServicoInfo()
 
-		' Fields are copied when the cursor is not at both ends at once. With no rows, EOF and BOF
-		' are both True, and an empty TarefaServicoInfo is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Fields are copied only when the cursor is at neither end. With no current row, EOF or
+		' BOF is True, and an empty TarefaServicoInfo is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objTarefaServicoInfo.Empresa_TarSer = Me.Empresa_TarSer
 			objTarefaServicoInfo.Obra_TarSer = Me.Obra_TarSer
 			objTarefaServicoInfo.Num_TarSer = Me.Num_TarSer

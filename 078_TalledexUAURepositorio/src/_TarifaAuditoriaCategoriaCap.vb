@@ -2495,9 +2495,9 @@ Public MustInherit Class _TarifaAuditoriaCategoriaCap
 			
 				Dim objTarifaAuditoriaCategoriaCapInfo As TarifaAuditoriaCategoriaCapInfo = New TarifaAuditoriaCategoriaCapInfo()
 			
-				' The copy is skipped only when BOF and EOF are both true, which ADO reports for
-				' an empty recordset. In that case the info returns with its default values.
-				If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+				' The copy is skipped when BOF or EOF is true, which ADO reports when there is
+				' no current row. In that case the info returns with its default values.
+				If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			
 				' A null column leaves the info field at its default. For such a column,
 				' SetColumnNull is applied to the entity's own row.

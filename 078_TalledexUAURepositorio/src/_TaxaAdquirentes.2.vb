@@ -209,16 +209,16 @@ Partial Public Class _TaxaAdquirentes
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. For an empty set the info comes back
-    ''' holding only default values.
+    ''' Copies the current row into a new info object. With no current row the info comes
+    ''' back holding only default values.
     ''' </summary>
     Public Function GetInfoData() As TaxaAdquirentesInfo
 
         Dim objTaxaAdquirentesInfo As New TaxaAdquirentesInfo()
 
-        ' This branch is skipped only when the view is at both EOF and BOF, which ADO reports
-        ' for an empty set.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' This branch is skipped when the view is at EOF or BOF, which ADO reports when there
+        ' is no current row.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objTaxaAdquirentesInfo.Num_tad = Me.Num_tad
             objTaxaAdquirentesInfo.CAPTarifa_tad = Me.CAPTarifa_tad

@@ -1572,12 +1572,12 @@ Public MustInherit Class _TerminaisPgto
 
 #Region "GetInfoData"
 	''' <summary>
-	''' It copies the current row into a new info object. Only when EOF and BOF are both true, an
-	''' empty recordset, are no fields copied, and a blank info object is returned.
+	''' It copies the current row into a new info object. When EOF or BOF is true, so that there
+	''' is no current row, no fields are copied, and a blank info object is returned.
 	''' </summary>
 	Public Function GetInfoData() As TerminaisPgtoInfo
 		Dim ResultInfo As New TerminaisPgtoInfo
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 				ResultInfo.Num_ter = Me.Num_ter
 				ResultInfo.NumEst_ter = Me.NumEst_ter
 				ResultInfo.CodTerminal_ter = Me.CodTerminal_ter

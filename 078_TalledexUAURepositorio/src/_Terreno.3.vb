@@ -327,9 +327,9 @@ Partial Public MustInherit Class _Terreno
     Public Function GetInfoData() As Talledex.UAU.Repositorio.TerrenoInfo
         Dim objTerrenoInfo As New TerrenoInfo
 
-        ' EOF and BOF are both true only for an empty recordset, so this test fails only when no
-        ' rows exist at all.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' EOF or BOF is true when there is no current row, so this test fails whenever no row is
+        ' current.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             ' These columns are read directly. The same set of columns that AddNew writes without
             ' a null check is read here without one.
             objTerrenoInfo.Codigo_Terr = Me.Codigo_Terr

@@ -764,9 +764,9 @@ Private _joins As JoinsProxy = Nothing
     '*  MÈtodo para retornar os dados de TestemunhaAcidente vindo do banco
     Public Function GetInfoData() As TestemunhaAcidenteInfo
         Dim objInfo As New TestemunhaAcidenteInfo
-        ' Values are copied unless both EOF and BOF hold, that is, unless no row is loaded. In
-        ' that case the returned info keeps its default values.
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        ' Values are copied only when neither EOF nor BOF holds, that is, when a row is
+        ' current. Otherwise the returned info keeps its default values.
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 
             objInfo.NumCapRH_tAcid = Me.NumCapRH_tAcid
 

@@ -678,9 +678,9 @@ Public MustInherit Class _TipoCapacitacao
 	Public Function GetInfoData() As TipoCapacitacaoInfo
 		Dim objTipoCapacitacaoInfo As New TipoCapacitacaoInfo
 
-		' When the recordset is both BOF and EOF, it has no rows, and an info object with no
-		' values assigned is returned.
-		If Not (me.DefaultView.EOF AndAlso me.DefaultView.BOF ) Then
+		' When the recordset is at BOF or EOF, it has no current row, and an info object
+		' with no values assigned is returned.
+		If Not (me.DefaultView.EOF OrElse me.DefaultView.BOF ) Then
 			objTipoCapacitacaoInfo.Num_TipCapaci = Num_TipCapaci
 
 			' For a null column the info field is left unassigned, so the info keeps its own

@@ -1171,9 +1171,9 @@ Public Sub Delete(objTipoCombustivelInfo As TipoCombustivelInfo)
 #Region "GetInfoData"
 Public Function GetInfoData() As TipoCombustivelInfo
 	Dim objTipoCombustivelInfo As TipoCombustivelInfo = New TipoCombustivelInfo()
-	' This is false only when the view is both at BOF and at EOF, as it is with no rows. In
+	' This is false when the view is at BOF or at EOF, as it is with no current row. In
 	' that case the returned info keeps its default values instead of causing an error.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		objTipoCombustivelInfo.Codigo_TComb = Me.Codigo_TComb
 		objTipoCombustivelInfo.Descricao_TComb = Me.Descricao_TComb
 		objTipoCombustivelInfo.DataAlt_TComb = Me.DataAlt_TComb

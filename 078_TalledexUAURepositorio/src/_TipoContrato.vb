@@ -487,14 +487,14 @@ return MyBase.LoadFromSql(strUAUADODB + s_Parameter, params, UAUADODB.CommandTyp
 			End Try
 		End Sub
 		''' <summary>
-		''' If the recordset is empty (both BOF and EOF), an info object with default values is
+		''' If there is no current row (BOF or EOF), an info object with default values is
 		''' returned. A null description is not copied, so the info keeps its default for that
 		''' field.
 		''' </summary>
 		Public Function GetInfoData() As TipoContratoInfo
 			Dim objTipoContratoInfo As TipoContratoInfo = New TipoContratoInfo
 
-			If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+			If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
 
 				objTipoContratoInfo.Cod_TipCon = Me.Cod_TipCon
 				If MyBase.IsColumnNull("Descr_TipCon") Then

@@ -836,8 +836,8 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
         Dim objTipoEventoInfo As TipoEventoInfo = New TipoEventoInfo()
 
-        ' EOF and BOF together mean no rows, and the returned object keeps its fields unset.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        ' EOF or BOF means no current row, and the returned object keeps its fields unset.
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objTipoEventoInfo
         End If
 

@@ -1323,9 +1323,9 @@ Public MustInherit Class _TipoImposto
 
 		Dim objTipoImpostoInfo As New TipoImpostoInfo()
 
-		' The values are copied unless the view is both BOF and EOF, which is the empty-set
-		' case. That case returns a freshly constructed info object.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The values are copied only when the view is at neither BOF nor EOF, that is, when
+		' there is a current row. Otherwise a freshly constructed info object is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objTipoImpostoInfo.Num_Imp = Me.Num_Imp
 			objTipoImpostoInfo.Descr_Imp = Me.Descr_Imp
 			objTipoImpostoInfo.DataCad_Imp = Me.DataCad_Imp

@@ -1025,12 +1025,12 @@ Public MustInherit Class _TipoOcorrencia
         End Try
     End Sub
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is at both BOF and EOF, as on
-    ''' an empty set, the object is returned with its default values.
+    ''' Copies the current row into a new info object. When the view is at BOF or EOF, so that
+    ''' there is no current row, the object is returned with its default values.
     ''' </summary>
     Public Function GetInfoData() As TipoOcorrenciaInfo
         Dim objTipoOcorrenciaInfo As New TipoOcorrenciaInfo
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTipoOcorrenciaInfo.Num_Toc = Me.Num_Toc
             objTipoOcorrenciaInfo.Descricao_Toc = Me.Descricao_Toc
             objTipoOcorrenciaInfo.DataCad_Toc = Me.DataCad_Toc

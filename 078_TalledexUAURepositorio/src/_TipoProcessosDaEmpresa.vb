@@ -1602,10 +1602,10 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
         Dim mInfo As New TipoProcessosDaEmpresaInfo
 
-        ' EOF and BOF both being true means there are no rows, and in that case an info object
+        ' EOF or BOF being true means there is no current row, and in that case an info object
         ' with no fields set is returned. A null column is likewise left unset on the returned
         ' info.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             mInfo.Num_TipProc = Me.Num_TipProc
             If MyBase.IsColumnNull(ColumnNames.Descri_TipProc) Then
                 MyBase.SetColumnNull(ColumnNames.Descri_TipProc)

@@ -826,9 +826,9 @@ Public MustInherit Class _TipoRescisao
     Public Function GetInfoData() as TipoRescisaoInfo
         Dim objTipoRescisaoInfo As TipoRescisaoInfo
         objTipoRescisaoInfo = New TipoRescisaoInfo()
-        ' The test fails only when the view is at both BOF and EOF, as with an empty
-        ' recordset. In that case the Info is returned with no values set.
-        If (Not (Me.DefaultView.EOF)) OrElse (Not (Me.DefaultView.BOF)) Then
+        ' The test fails when the view is at BOF or EOF, that is, when there is no
+        ' current row. In that case the Info is returned with no values set.
+        If (Not (Me.DefaultView.EOF)) AndAlso (Not (Me.DefaultView.BOF)) Then
         
         objTipoRescisaoInfo.Codigo_Tres = Me.Codigo_Tres
         objTipoRescisaoInfo.Descricao_Tres = Me.Descricao_Tres

@@ -1134,12 +1134,12 @@ Call ValidaDELETE(objTipoTreinamentoInfo.Num_TipTre)
  End Sub
  
  ''' <summary>
- ''' With no current row (both EOF and BOF), a blank object is returned. A null column leaves the
+ ''' With no current row (EOF or BOF), a blank object is returned. A null column leaves the
  ''' matching field of the result unset instead of copying a value.
  ''' </summary>
  Public Function GetInfoData() As TipoTreinamentoInfo
 	Dim objResultInfo as New TipoTreinamentoInfo()
-	If MyClass.DefaultView.EOF AndAlso MyClass.DefaultView.BOF Then
+	If MyClass.DefaultView.EOF OrElse MyClass.DefaultView.BOF Then
 		Return objResultInfo
 	End If
 

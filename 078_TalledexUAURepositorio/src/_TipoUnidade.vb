@@ -447,9 +447,9 @@ Public MustInherit Class _TipoUnidade
 
 	Public Function GetInfoData() As TipoUnidadeInfo
 		Dim objTipoUnidadeInfo As TipoUnidadeInfo = New TipoUnidadeInfo()
-		' An empty info object is returned only when the view is at both BOF and EOF, which
-		' means no rows.
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		' An empty info object is returned when the view is at BOF or EOF, which means no
+		' current row.
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			objTipoUnidadeInfo.Cod_Tun = Me.Cod_Tun
 			objTipoUnidadeInfo.Descricao_Tun = Me.Descricao_Tun
 			objTipoUnidadeInfo.UsrAlt_TUn = Me.UsrAlt_TUn

@@ -807,9 +807,9 @@ Public MustInherit Class _TipoVacinas
 
 	Public Function GetInfoData() As TipoVacinasInfo
 		Dim objTipoVacinasInfo As New TipoVacinasInfo()
-		' Fields are copied when the view is not at both BOF and EOF. When the view is at both,
-		' the returned object holds only its defaults.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when the view is at neither BOF nor EOF. When the view is at
+		' either, the returned object holds only its defaults.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objTipoVacinasInfo.Num_TVac = Me.Num_TVac
 			objTipoVacinasInfo.Descricao_TVac = Me.Descricao_TVac
 			If Me.IsColumnNull("UsrCad_TVac") Then

@@ -2071,9 +2071,9 @@ Public MustInherit Class _TipoVenc
     Public Function GetInfoData() As TipoVencInfo
         Dim objTipoVencInfo As New TipoVencInfo
 
-        ' EOF and BOF together mean there are no rows. In that case the info object comes back
+        ' EOF or BOF means there is no current row. In that case the info object comes back
         ' with default values.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
             objTipoVencInfo.Cod_tv = Cod_tv
 

@@ -937,12 +937,12 @@ End Class
 #End Region
 
 	''' <summary>
-	''' Values are copied unless the view is both at EOF and at BOF. Optional columns that are null
-	''' are left unset on the returned object.
+	''' Values are copied only when the view is at neither EOF nor BOF. Optional columns that are
+	''' null are left unset on the returned object.
 	''' </summary>
 	Public Function GetInfoData() As TipologiaProducaoInfo 
 		Dim objTipologiaProducaoInfo as New TipologiaProducaoInfo()
-			If  Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+			If  Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objTipologiaProducaoInfo.Codigo_tipprod = Me.Codigo_tipprod
 			objTipologiaProducaoInfo.Descricao_tipprod = Me.Descricao_tipprod
 			IF (Me.IsColumnNull(ColumnNames.Anexos_tipprod )) Then 

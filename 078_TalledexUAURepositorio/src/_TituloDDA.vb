@@ -2272,16 +2272,16 @@ Public MustInherit Class _TituloDDA
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. Fields are read unless the view is at both BOF
-    ''' and EOF, as with an empty set. In that case every property of the result is at its
-    ''' default. For a null column, the info property keeps its default (Nothing, 0 or
-    ''' DateTime.MinValue) and the info's own null flag is not set. IsColumnNull on the result
-    ''' therefore reports False for that column. The SetColumnNull calls below act on this
-    ''' entity, not on the info.
+    ''' Copies the current row into a new info. Fields are read only when there is a current
+    ''' row, that is, when the view is at neither BOF nor EOF. Otherwise every property of the
+    ''' result is at its default. For a null column, the info property keeps its default
+    ''' (Nothing, 0 or DateTime.MinValue) and the info's own null flag is not set.
+    ''' IsColumnNull on the result therefore reports False for that column. The SetColumnNull
+    ''' calls below act on this entity, not on the info.
     ''' </summary>
     Public Function GetInfoData() As TituloDDAInfo
         Dim objTituloDDAInfo As TituloDDAInfo = New TituloDDAInfo()
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTituloDDAInfo.Id_tdda = Me.Id_tdda
             objTituloDDAInfo.IdDda_tdda = Me.IdDda_tdda
             ' A propriedade CpfCnpj_tdda pode ser nula?

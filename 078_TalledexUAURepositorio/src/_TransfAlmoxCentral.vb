@@ -1358,9 +1358,9 @@ Public MustInherit Class _TransfAlmoxCentral
             TransfAlmoxCentralInfo
 
         Dim objTransfAlmoxCentralInfo As TransfAlmoxCentralInfo = New TransfAlmoxCentralInfo
-        ' Fields are copied unless the view is both BOF and EOF, which holds when there are no
-        ' rows. In that case the returned object carries only its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is at neither BOF nor EOF, that is, when there
+        ' is a current row. Otherwise the returned object carries only its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTransfAlmoxCentralInfo.NumSai_ItemAlmC = Me.NumSai_ItemAlmC
             objTransfAlmoxCentralInfo.EmpresaSai_ItemAlmC = Me.EmpresaSai_ItemAlmC
             objTransfAlmoxCentralInfo.Empresa_ItemAlmC = Me.Empresa_ItemAlmC

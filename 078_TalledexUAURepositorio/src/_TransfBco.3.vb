@@ -559,9 +559,9 @@ Partial Public MustInherit Class _TransfBco
     ''' </summary>
     Public Function GetInfoData() As TransfBcoInfo
         Dim MyTransfBcoInfo As New TransfBcoInfo
-        ' The test fails only when BOF and EOF are both true, which happens when there are no
-        ' rows. In that case the returned TransfBcoInfo has no field set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The test fails when BOF or EOF is true, which happens when there is no current row.
+        ' In that case the returned TransfBcoInfo has no field set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Key fields are read without a null check, matching how AddNew writes them.
             MyTransfBcoInfo.Empresa_tb = Empresa_tb
             MyTransfBcoInfo.NumDoc_tb = NumDoc_tb

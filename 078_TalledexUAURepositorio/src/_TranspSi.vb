@@ -2342,14 +2342,14 @@ Public MustInherit Class _TranspSi
   End Sub
   
   ''' <summary>
-  ''' Copies the current row into a new TranspSiInfo. The guard fails only when the view is at EOF
-  ''' and BOF together, which for ADO means no rows. In that case every field of the result keeps
-  ''' its default.
+  ''' Copies the current row into a new TranspSiInfo. The guard fails when the view is at EOF or
+  ''' BOF, which for ADO means no current row. In that case every field of the result keeps its
+  ''' default.
   ''' </summary>
   Public Function GetInfoData() As TranspSiInfo
       Dim objTranspSiInfo As New TranspSiInfo
 
-      If Not Me.DefaultView.Eof OrElse Not Me.DefaultView.BOF Then
+      If Not Me.DefaultView.Eof AndAlso Not Me.DefaultView.BOF Then
 
           objTranspSiInfo.Empresa_TransSi = Me.Empresa_TransSi 
           objTranspSiInfo.Numcot_TransSi = Me.Numcot_TransSi 

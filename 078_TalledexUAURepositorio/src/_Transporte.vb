@@ -813,9 +813,9 @@ Public MustInherit Class _Transporte
 
     Public Function GetInfoData() As TransporteInfo
         Dim obj As New TransporteInfo
-        ' An empty TransporteInfo is returned only when the view is at both BOF and EOF. Columns
-        ' that are null here stay unset on the returned object.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' An empty TransporteInfo is returned when the view is at BOF or EOF, that is, when
+        ' there is no current row. Columns that are null here stay unset on the returned object.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             obj.Empresa_Trans = Me.Empresa_Trans
             obj.Numcot_trans = Me.Numcot_trans
             obj.CodIns_trans = Me.CodIns_trans

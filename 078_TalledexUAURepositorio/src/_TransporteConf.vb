@@ -2324,9 +2324,9 @@ Dim objTransporteConfCurrent As New TransporteConf()
     Public Function GetInfoData() As TransporteConfInfo
 	  Dim info As New TransporteConfInfo()
 
-	   ' The condition is false only when BOF and EOF are both true, which ADO reports for a
-	   ' recordset with no rows. In that case the returned object carries only its default values.
-	   If (Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF) Then
+	   ' The condition is false when BOF or EOF is true, which ADO reports for a recordset with no
+	   ' current row. In that case the returned object carries only its default values.
+	   If (Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF) Then
 			info.Empresa_Trans = Empresa_Trans
 			info.Obra_trans = Obra_trans
 			info.Numcot_trans = Numcot_trans

@@ -1254,9 +1254,9 @@ Public MustInherit Class _Trecho
 	Public Function GetInfoData() As TrechoInfo
 		Dim objTrecho As TrechoInfo = New TrechoInfo
 
-		' The condition fails only when the cursor is at both BOF and EOF, as on an empty
-		' recordset. In that case an empty TrechoInfo is returned.
-		If ( Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' The condition fails when the cursor is at BOF or EOF, that is, when there is no
+		' current row. In that case an empty TrechoInfo is returned.
+		If ( Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objTrecho.Num_Trec = Me.Num_Trec
 			objTrecho.Descricao_Trec = Me.Descricao_Trec
 			objTrecho.ValUnitario_Trec = Me.ValUnitario_Trec

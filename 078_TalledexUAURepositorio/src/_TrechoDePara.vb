@@ -543,9 +543,9 @@ Public MustInherit Class _TrechoDePara
 
 	Public Function GetInfoData() As TrechoDeParaInfo
 		Dim objTrechoDeParaInfo As New TrechoDeParaInfo()
-		' The fields are filled unless the view is both at BOF and EOF, meaning it has no
-		' rows. In that case the info comes back with default values.
-		If (MyBase.DefaultView.EOF = False) OrElse (MyBase.DefaultView.BOF = False) Then
+		' The fields are filled only when the view is at neither BOF nor EOF, meaning it
+		' has a current row. Otherwise the info comes back with default values.
+		If (MyBase.DefaultView.EOF = False) AndAlso (MyBase.DefaultView.BOF = False) Then
 			objTrechoDeParaInfo.NumTrec_tredp = Me.NumTrec_tredp 
 			objTrechoDeParaInfo.NumEmpB_tredp = Me.NumEmpB_tredp 
 			objTrechoDeParaInfo.NumTrecExterno_tredp = Me.NumTrecExterno_tredp 

@@ -1153,14 +1153,14 @@ Public MustInherit Class _TrechoFuncionario
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new Info. When the view is both BOF and EOF, as with no rows,
-    ''' the Info is returned with its default values.
+    ''' Copies the current row into a new Info. When the view is at BOF or EOF, so that there is no
+    ''' current row, the Info is returned with its default values.
     ''' </summary>
     Public Function GetInfoData() As TrechoFuncionarioInfo
 
         Dim objTrechoFuncionarioInfo As TrechoFuncionarioInfo = New TrechoFuncionarioInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objTrechoFuncionarioInfo.NumTrec_TrecFunc = Me.NumTrec_TrecFunc
             objTrechoFuncionarioInfo.NumCapRH_TrecFunc = Me.NumCapRH_TrecFunc

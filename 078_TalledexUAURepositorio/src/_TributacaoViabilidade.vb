@@ -1909,14 +1909,14 @@ Public MustInherit Class _TributacaoViabilidade
 #End Region
 
     ''' <summary>
-    ''' Copies the current row into a new Info. The fields are filled unless the view is at both BOF
-    ''' and EOF, which is the state of an empty view. In that case the Info keeps its defaults. A
-    ''' null rate or limit is left unset in the Info.
+    ''' Copies the current row into a new Info. The fields are filled only when there is a current
+    ''' row, that is, when the view is at neither BOF nor EOF. Otherwise the Info keeps its
+    ''' defaults. A null rate or limit is left unset in the Info.
     ''' </summary>
     Public Function GetInfoData() As TributacaoViabilidadeInfo
 
         Dim objTributacaoViabilidadeInfo As TributacaoViabilidadeInfo = New TributacaoViabilidadeInfo
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
     		objTributacaoViabilidadeInfo.CodTipoTrib_tribviab = Me.CodTipoTrib_tribviab 
     		objTributacaoViabilidadeInfo.NumSet_tribviab = Me.NumSet_tribviab 
     		objTributacaoViabilidadeInfo.NumContEmpreeSet_tribviab = Me.NumContEmpreeSet_tribviab 

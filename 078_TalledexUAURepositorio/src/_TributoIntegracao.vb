@@ -1153,9 +1153,9 @@ Me.ArmazenarPosicaoEFiltro()
         Dim tmp As TributoIntegracaoInfo
         tmp = New TributoIntegracaoInfo()
 
-        ' Fields are read unless EOF and BOF are both set, which is the empty row set. In that
-        ' case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are read only when neither EOF nor BOF is set, that is, when there is a
+        ' current row. Otherwise the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
     ' The key, CodPgto_tri, Status_tri and TipoIdent_tri are read without a null
     ' check.

@@ -2208,14 +2208,14 @@ Public MustInherit Class _TributoVincProc
 
 
 	''' <summary>
-	''' Copies the current row into a new info. If EOF and BOF are both true the recordset is empty,
-	''' and an info with only its defaults is returned, which looks the same as a row holding those
-	''' defaults.
+	''' Copies the current row into a new info. If EOF or BOF is true the recordset has no current
+	''' row, and an info with only its defaults is returned, which looks the same as a row holding
+	''' those defaults.
 	''' </summary>
 	Public Function GetInfoData() As TributoVincProcInfo
 		Dim objInfo As TributoVincProcInfo = New TributoVincProcInfo
 
-		If Not ((CType(Me.DefaultView, RecordsetClass).EOF = True) AndAlso (CType(Me.DefaultView, RecordsetClass).BOF = True)) Then
+		If Not ((CType(Me.DefaultView, RecordsetClass).EOF = True) OrElse (CType(Me.DefaultView, RecordsetClass).BOF = True)) Then
             
                 objInfo.Empresa_tvp = Me.Empresa_tvp 
                 objInfo.NumTri_tvp = Me.NumTri_tvp 

@@ -1356,9 +1356,9 @@ Public Function GetInfoData() As UnidInsumoGeralInfo
 
     Dim objInfo As UnidInsumoGeralInfo = New UnidInsumoGeralInfo()
 
-	' An info object is always returned. Its fields are copied unless the view reports both BOF
-	' and EOF, which ADO does for an empty recordset.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF  Then
+	' An info object is always returned. Its fields are copied only when the view reports
+	' neither BOF nor EOF, that is, when ADO has a current row.
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF  Then
 		objInfo.CodIns_UnIns = Me.CodIns_UnIns
 		objInfo.CodUn_UnIns = Me.CodUn_UnIns
 		objInfo.Padrao_UnIns = Me.Padrao_UnIns

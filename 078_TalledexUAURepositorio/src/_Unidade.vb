@@ -529,9 +529,9 @@ Public MustInherit Class _Unidade
    
 		Dim objInfo As New UnidadeInfo
    
-		' Fields are copied unless the view is at both BOF and EOF, as with an empty set. In
-		' that case an empty UnidadeInfo is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise an empty UnidadeInfo is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Cod_Un = Me.Cod_Un
 			objInfo.Descricao_Un = Me.Descricao_Un
 			objInfo.AtInat_Un = Me.AtInat_Un

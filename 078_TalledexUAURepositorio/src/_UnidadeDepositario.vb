@@ -1189,9 +1189,9 @@ Public MustInherit Class _UnidadeDepositario
     Public Function GetInfoData() As UnidadeDepositarioInfo
         Dim objUnidadeDepositarioInfo As UnidadeDepositarioInfo = New UnidadeDepositarioInfo()
 
-        'Só haverá infodata() se o recordset estiver aberto com algum registro.
-        'Registros vazios não prosseguirão sendo substituído por um novo objeto com valores padrões da classe.
-        If CType(Me.DefaultView, RecordsetClass).EOF = False OrElse CType(Me.DefaultView, RecordsetClass).BOF = False Then
+        'Só haverá infodata() se o recordset estiver posicionado em um registro.
+        'Sem registro corrente não prosseguirá, sendo substituído por um novo objeto com valores padrões da classe.
+        If CType(Me.DefaultView, RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, RecordsetClass).BOF = False Then
 						
 			objUnidadeDepositarioInfo.Empresa_und = Empresa_und
 			objUnidadeDepositarioInfo.Prod_und = Prod_und

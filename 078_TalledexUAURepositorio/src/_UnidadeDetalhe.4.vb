@@ -423,9 +423,9 @@ Partial Public MustInherit Class _UnidadeDetalhe
 
         Dim _UnidadeDetalheInfo As New UnidadeDetalheInfo
 
-        ' An empty view (both EOF and BOF) returns a fresh info with nothing copied. In that case
-        ' the result cannot be told apart from a row holding the info's initial values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' A view with no current row (EOF or BOF) returns a fresh info with nothing copied. In
+        ' that case the result cannot be told apart from a row holding the info's initial values.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 
             _UnidadeDetalheInfo.Empresa_udt = Empresa_udt
             _UnidadeDetalheInfo.Prod_udt = Prod_udt

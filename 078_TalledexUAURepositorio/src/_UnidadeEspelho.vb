@@ -1403,10 +1403,10 @@ Public MustInherit Class _UnidadeEspelho
 	''' </summary>
 	Public Function GetInfoData() As UnidadeEspelhoInfo
 		Dim objUnidadeEspelhoInfo As New UnidadeEspelhoInfo()
-		' This block is skipped only when the recordset is at both BOF and EOF, which ADO
-		' reports for a recordset with no rows. In that case the caller receives an info
+		' This block is skipped when the recordset is at BOF or EOF, which ADO reports
+		' for a recordset with no current row. In that case the caller receives an info
 		' object holding default values.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			objUnidadeEspelhoInfo.Empresa_une = Empresa_une
 			objUnidadeEspelhoInfo.Num_une = Num_une
 			objUnidadeEspelhoInfo.NumProd_une = NumProd_une

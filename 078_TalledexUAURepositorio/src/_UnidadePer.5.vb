@@ -52,14 +52,14 @@ Partial Public MustInherit Class _UnidadePer
 		End Try
 	End Sub
 	''' <summary>
-	''' Copies the current record into a new UnidadePerInfo. It always returns an object; on an
-	''' empty recordset every field keeps the value a new UnidadePerInfo starts with.
+	''' Copies the current record into a new UnidadePerInfo. It always returns an object; with
+	''' no current row every field keeps the value a new UnidadePerInfo starts with.
 	''' </summary>
 	Public Function GetInfoData() As UnidadePerInfo
 		Dim objInfo As New UnidadePerInfo()
-		' This is false only when EOF and BOF are both set, which is how ADO reports an empty
-		' recordset.
-		If CBool(Not DefaultView.EOF) OrElse CBool(Not DefaultView.BOF) Then
+		' This is false when EOF or BOF is set, which is how ADO reports that there is no
+		' current row.
+		If CBool(Not DefaultView.EOF) AndAlso CBool(Not DefaultView.BOF) Then
 			' The three key columns, Vendido_unid, UsrCad_unid and DataCad_unid are copied
 			' with no null check. Every other column is checked first.
 			objInfo.Empresa_unid = Me.Empresa_unid

@@ -1629,9 +1629,9 @@ Public MustInherit Class _UnidadePerHistEntregaChaves
 	Public Function GetInfoData() As UnidadePerHistEntregaChavesInfo
 		
 		Dim objUnidadePerHistEntregaChavesInfo As New UnidadePerHistEntregaChavesInfo
-		' Values are copied unless BOF and EOF are both true, which is the empty view. An
-		' empty view returns an info object holding only its defaults.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' Values are copied only when neither BOF nor EOF is true, that is, when there is
+		' a current row. Otherwise an info object holding only its defaults is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 	objUnidadePerHistEntregaChavesInfo.Num_unidhec = Me.Num_unidhec	
 	objUnidadePerHistEntregaChavesInfo.Empresa_unidhec = Me.Empresa_unidhec	
 	objUnidadePerHistEntregaChavesInfo.Prod_unidhec = Me.Prod_unidhec	

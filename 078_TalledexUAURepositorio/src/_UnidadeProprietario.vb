@@ -2363,9 +2363,9 @@ Public MustInherit Class _UnidadeProprietario
 		Public Function GetInfoData() As UnidadeProprietarioInfo
 			Dim objUnidadeProprietarioInfo As New UnidadeProprietarioInfo()
 
-			' The condition is false only when the view is both EOF and BOF, which means an
-			' empty recordset. In that case an info object with default values is returned.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' The condition is false when the view is at EOF or BOF, which means there is
+			' no current row. In that case an info object with default values is returned.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 				objUnidadeProprietarioInfo.Empresa_unp = Me.Empresa_unp
 				objUnidadeProprietarioInfo.Prod_unp = Me.Prod_unp

@@ -862,16 +862,16 @@ Public MustInherit Class _UnidadeProprietarioHist
 #Region "GetInfoData"
 
     ''' <summary>
-    ''' Copies the current row into a new info. If the set is empty, or the cursor is at both
-    ''' BOF and EOF, the info is returned with default values. UsrCad_unph and
+    ''' Copies the current row into a new info. If there is no current row, that is, if the
+    ''' cursor is at BOF or EOF, the info is returned with default values. UsrCad_unph and
     ''' EmpresaCalcReceita_unph are copied only when not null. When they are null, the info
     ''' keeps its own default for them.
     ''' </summary>
     Public Function GetInfoData() As UnidadeProprietarioHistInfo
         Dim objUnidadeProprietarioHistInfo As UnidadeProprietarioHistInfo = New UnidadeProprietarioHistInfo
-        ' The condition is true unless the cursor is at both BOF and EOF, which is the state
-        ' of an empty set.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' The condition is true only when the cursor is at neither BOF nor EOF, that is, on
+        ' a current row.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objUnidadeProprietarioHistInfo.Num_unph = Num_unph
             objUnidadeProprietarioHistInfo.Empresa_unph = Empresa_unph
             objUnidadeProprietarioHistInfo.Prod_unph = Prod_unph

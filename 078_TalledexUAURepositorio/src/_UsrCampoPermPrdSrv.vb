@@ -1240,12 +1240,12 @@ End Class
 #Region "ItemStructure"
 
 	''' <summary>
-	''' Copies the current row into a new Info. For an empty set, where EOF and BOF are both true,
-	''' the Info keeps every field at its default.
+	''' Copies the current row into a new Info. With no current row, where EOF or BOF is true, the
+	''' Info keeps every field at its default.
 	''' </summary>
 	Public Function GetInfoData() As UsrCampoPermPrdSrvInfo
 		Dim objUsrCampoPermPrdSrvInfo As New UsrCampoPermPrdSrvInfo()
-		If Not(Me.DefaultView.EOF) OrElse Not(Me.DefaultView.BOF)Then
+		If Not(Me.DefaultView.EOF) AndAlso Not(Me.DefaultView.BOF)Then
 			objUsrCampoPermPrdSrvInfo.Usuario_ucp = Me.Usuario_ucp
 			objUsrCampoPermPrdSrvInfo.Campo_ucp = Me.Campo_ucp
 			objUsrCampoPermPrdSrvInfo.Tabela_ucp = Me.Tabela_ucp

@@ -764,9 +764,9 @@ Public MustInherit Class _UsrGrpAtualizaBD
     Public Function GetInfoData() As UsrGrpAtualizaBDInfo
         Dim objUsrGrpAtualizaBDInfo As UsrGrpAtualizaBDInfo = New UsrGrpAtualizaBDInfo()
 
-        ' EOF and BOF together mean no rows. In that case the returned Info keeps its default
+        ' EOF or BOF means no current row. In that case the returned Info keeps its default
         ' values.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objUsrGrpAtualizaBDInfo.UsrGrp_ugabd = Me.UsrGrp_ugabd
             objUsrGrpAtualizaBDInfo.Tipo_ugabd = Me.Tipo_ugabd
         End If

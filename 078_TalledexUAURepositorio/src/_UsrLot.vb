@@ -1150,9 +1150,9 @@ Partial Public MustInherit Class _UsrLot
 		' V 2.3.7
 	Public Function GetInfoData() As UsrLotInfo
 		Dim objUsrLotInfo As UsrLotInfo = New UsrLotInfo()
-		' When the recordset is empty, so that BOF and EOF are both true, the returned object has
-		' no columns set. Null optional columns are left unset on the returned object.
-		If  (CType(Me.DefaultView, RecordsetClass).EOF = False OrElse CType(Me.DefaultView, RecordsetClass).BOF = False) Then
+		' When the recordset has no current row, so that BOF or EOF is true, the returned object
+		' has no columns set. Null optional columns are left unset on the returned object.
+		If  (CType(Me.DefaultView, RecordsetClass).EOF = False AndAlso CType(Me.DefaultView, RecordsetClass).BOF = False) Then
 					objUsrLotInfo.User_ul = Me.User_ul
 					objUsrLotInfo.Depto_ul = Me.Depto_ul
 

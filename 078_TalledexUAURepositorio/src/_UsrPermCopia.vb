@@ -535,9 +535,9 @@ Public MustInherit Class _UsrPermCopia
 
         Dim objUsrPermCopiaInfo As New UsrPermCopiaInfo
 
-        ' This condition is false only when the view is at both BOF and EOF, which means it
-        ' holds no rows. In that case an Info with default field values is returned.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' This condition is false when the view is at BOF or EOF, which means it has no
+        ' current row. In that case an Info with default field values is returned.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
             objUsrPermCopiaInfo.Usr_upc = Me.Usr_upc
             objUsrPermCopiaInfo.UsrCopia_upc = Me.UsrCopia_upc

@@ -1037,9 +1037,9 @@ Private Sub ValidaDadosNotNull(ByVal objUsrPermEmailCorporativoInfo As UsrPermEm
     Public Function GetInfoData() As UsrPermEmailCorporativoInfo
         Dim obj As UsrPermEmailCorporativoInfo = New UsrPermEmailCorporativoInfo()
 
-        ' When the view is at both EOF and BOF there are no rows. The returned object then
+        ' When the view is at EOF or BOF there is no current row. The returned object then
         ' keeps its default values instead of raising an error.
-        If (Me.DefaultView.EOF And Me.DefaultView.BOF) = False Then
+        If (Me.DefaultView.EOF Or Me.DefaultView.BOF) = False Then
 
             obj.EmailRemetente_upec = Me.EmailRemetente_upec        
             obj.Usr_upec = Me.Usr_upec        

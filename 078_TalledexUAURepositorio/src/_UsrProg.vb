@@ -1215,9 +1215,9 @@ End Sub
     Public Function GetInfoData() As UsrProgInfo
         Dim objUsrProgInfo As UsrProgInfo = new UsrProgInfo()
 
-        ' EOF together with BOF means no rows are loaded. A blank info object is returned instead
-        ' of reading from a missing row.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        ' EOF or BOF means no row is current. A blank info object is returned instead of reading
+        ' from a missing row.
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return objUsrProgInfo
         End If
 

@@ -1143,9 +1143,9 @@ Public MustInherit Class _UsuarioEmail
 	Public Function GetInfoData() As UsuarioEmailInfo
 		Dim objUsuarioEmailInfo As UsuarioEmailInfo = New UsuarioEmailInfo()
 
-		' EOF and BOF together mean the recordset is empty. In that case an info object with no
-		' fields set is returned, not an error.
-		If(Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF)) Then
+		' EOF or BOF means the recordset has no current row. In that case an info object with
+		' no fields set is returned, not an error.
+		If(Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF)) Then
 			objUsuarioEmailInfo.ServidorSmtp_UsrEmail = Me.ServidorSmtp_UsrEmail
 			objUsuarioEmailInfo.Usr_UsrEmail = Me.Usr_UsrEmail
 			' A null column leaves the matching info field unset.

@@ -594,9 +594,9 @@ Public MustInherit Class _UsuarioMobile
 	Public Function GetInfoData() as UsuarioMobileInfo
 
 		Dim objUsuarioMobileInfo As New UsuarioMobileInfo
-		' Fields are copied unless the view is at both BOF and EOF, which ADO reports for an empty
-		' recordset. In that case the returned object keeps its default values.
-		If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+		' Fields are copied only when the view is at neither BOF nor EOF; ADO sets one of them
+		' when there is no current row. Otherwise the returned object keeps its default values.
+		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objUsuarioMobileInfo.Login_usrm = Me.Login_usrm
 			objUsuarioMobileInfo.DataCad_usrm = Me.DataCad_usrm
 			

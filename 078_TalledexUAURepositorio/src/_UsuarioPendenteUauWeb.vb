@@ -961,7 +961,7 @@ Public MustInherit Class _UsuarioPendenteUauWeb
     Public Function GetInfoData() As UsuarioPendenteUauWebInfo
         Dim stcInfo As UsuarioPendenteUauWebInfo = New UsuarioPendenteUauWebInfo()
 
-        If Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF Then
+        If Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF Then
 
             stcInfo.CodPes_upweb = Me.CodPes_upweb
             stcInfo.Login_upweb = Me.Login_upweb

@@ -3214,9 +3214,9 @@ Public MustInherit Class _Usuarios
     Public Function GetInfoData() As UsuariosInfo
         Dim objInfo As UsuariosInfo = New UsuariosInfo
 
-        ' The copy is skipped only when EOF and BOF are both true, which means the recordset is
-        ' empty. In that case a blank UsuariosInfo is returned.
-        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+        ' The copy is skipped when EOF or BOF is true, which means there is no current row. In
+        ' that case a blank UsuariosInfo is returned.
+        If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             ' Login_usr, Nome_usr, Senha_usr and Status_usr are read without a null test. Optional
             ' columns below are copied only when they are not NULL.
             objInfo.Login_usr = Me.Login_usr

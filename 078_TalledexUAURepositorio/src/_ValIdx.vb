@@ -1423,9 +1423,9 @@ Public MustInherit Class _ValIdx
     Public Function GetInfoData() As ValIdxInfo
         Dim Info As New ValIdxInfo
 
-        ' The copy is skipped only when BOF and EOF are both true, that is, when the recordset is
-        ' empty. Info then comes back with default values.
-        If (CType(Me.DefaultView, RecordsetClass).EOF = False) OrElse (CType(Me.DefaultView, RecordsetClass).BOF = False) Then
+        ' The copy is skipped when BOF or EOF is true, that is, when there is no current row.
+        ' Info then comes back with default values.
+        If (CType(Me.DefaultView, RecordsetClass).EOF = False) AndAlso (CType(Me.DefaultView, RecordsetClass).BOF = False) Then
             Info.Idx_vi = Me.Idx_vi
             Info.Data_vi = Me.Data_vi
             Info.Valor_vi = Me.Valor_vi

@@ -1279,9 +1279,9 @@ Public MustInherit Class _ValIdxHistorico
 
 	Public Function GetInfoData() As ValIdxHistoricoInfo
 		Dim objValIdxHistoricoInfo As New ValIdxHistoricoInfo()
-		' The fields are copied unless the view is at both BOF and EOF, the empty case. In that
-		' case an info with default values is returned.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The fields are copied only when there is a current row, that is, when the view is at
+		' neither BOF nor EOF. Otherwise an info with default values is returned.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objValIdxHistoricoInfo.Num_vih = Me.Num_vih
 			objValIdxHistoricoInfo.Idx_vih = Me.Idx_vih
 			objValIdxHistoricoInfo.Valor_vih = Me.Valor_vih

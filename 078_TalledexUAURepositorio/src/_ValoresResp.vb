@@ -1388,7 +1388,7 @@ End Sub
 ''' </summary>
 Public Function GetInfoData() as ValoresRespInfo
 	Dim objValoresRespInfo As New ValoresRespInfo()
-       If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+       If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
            objValoresRespInfo.Num_ValResp = Num_ValResp
            objValoresRespInfo.NumForm_ValResp = NumForm_ValResp
            objValoresRespInfo.NumPerg_ValResp = NumPerg_ValResp

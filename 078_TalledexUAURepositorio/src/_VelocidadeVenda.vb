@@ -778,13 +778,13 @@ Public MustInherit Class _VelocidadeVenda
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. Fields are read unless the view is at
-    ''' both BOF and EOF. In that case the info comes back with every field at its default,
-    ''' never Nothing.
+    ''' Copies the current row into a new info object. Fields are read only when the view is
+    ''' at neither BOF nor EOF. Otherwise the info comes back with every field at its
+    ''' default, never Nothing.
     ''' </summary>
     Public Function GetInfoData() As VelocidadeVendaInfo
         Dim objVelocidadeVendaInfo As New VelocidadeVendaInfo
-        If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             objVelocidadeVendaInfo.CodTipoUnid_VV = Me.CodTipoUnid_VV
             objVelocidadeVendaInfo.NumBloco_VV = Me.NumBloco_VV
             objVelocidadeVendaInfo.Mes_VV = Me.Mes_VV

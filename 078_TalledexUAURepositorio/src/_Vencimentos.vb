@@ -1460,9 +1460,9 @@ Public MustInherit Class _Vencimentos
 	Public Function GetInfoData() As VencimentosInfo	
 		Dim objVencimentosInfo As New VencimentosInfo
 	
-		' Copying is skipped only when EOF and BOF are both true, that is, an empty view. In
-		' that case an object with default values is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' Copying is skipped when EOF or BOF is true, that is, when there is no current row.
+		' In that case an object with default values is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 	
 			objVencimentosInfo.Empresa_Vcto = Me.Empresa_Vcto				
 			objVencimentosInfo.Obra_Vcto = Me.Obra_Vcto				

@@ -2012,10 +2012,9 @@ Private _aggregateClause As AggregateClause = Nothing
 
     Public Function GetInfoData() As VendRecLogParcInfo
         Dim info As VendRecLogParcInfo = New VendRecLogParcInfo()
-        ' The columns are copied unless the recordset is at BOF and EOF at the same time,
-        ' which is the state of an empty recordset. In that case a new, unfilled info object
-        ' is returned.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The columns are copied only when the recordset is at neither BOF nor EOF, that is,
+        ' when there is a current row. Otherwise a new, unfilled info object is returned.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             info.Empresa_vrl = Me.Empresa_vrl
             info.NumVen_Vrl = Me.NumVen_Vrl
             info.Obra_Vrl = Me.Obra_Vrl

@@ -3888,15 +3888,15 @@ Public MustInherit Class _VendaCarteira
 	End Sub
 	
 	''' <summary>
-	''' Builds a record from the current row. The copy is skipped only when both EOF and BOF are
-	''' true, which means an empty view; in that case a record with default values is returned.
-	''' Columns that are NULL in the row keep the record's defaults.
+	''' Builds a record from the current row. The copy is skipped when EOF or BOF is true, which
+	''' means no current row; in that case a record with default values is returned. Columns
+	''' that are NULL in the row keep the record's defaults.
 	''' </summary>
 	Public Function GetInfoData() As VendaCarteiraInfo
 		
 		Dim objVendaCarteiraInfo As VendaCarteiraInfo = New VendaCarteiraInfo()
 		
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 			
 			objVendaCarteiraInfo.Id_vc = Me.Id_vc
 			

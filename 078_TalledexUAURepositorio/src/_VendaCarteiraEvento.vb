@@ -1666,9 +1666,9 @@ MustInherit Public Class _VendaCarteiraEvento
 
         Dim objVendaCarteiraEventoInfo As New VendaCarteiraEventoInfo
 
-        ' The info object stays empty only when the cursor is at both BOF and EOF, as with an
-        ' empty recordset. Nullable columns holding NULL keep the info object's defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The info object stays empty when the cursor is at BOF or EOF, that is, when there
+        ' is no current row. Nullable columns holding NULL keep the info object's defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objVendaCarteiraEventoInfo.Id_vce = Me.Id_vce
             objVendaCarteiraEventoInfo.TipoRegistro_vce = Me.TipoRegistro_vce

@@ -2490,7 +2490,7 @@ Public Overridable Property s_PercentualJuros_vcf As String
 
 		Dim objVendaCarteiraFIDCInfo As VendaCarteiraFIDCInfo = New VendaCarteiraFIDCInfo
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objVendaCarteiraFIDCInfo.Id_vcf = Me.Id_vcf
 			objVendaCarteiraFIDCInfo.Idvc_vcf = Me.Idvc_vcf

@@ -165,8 +165,8 @@ Partial Public Class _VendaCarteiraObra
         Dim objVendaCarteiraObraInfo As VendaCarteiraObraInfo
         objVendaCarteiraObraInfo = New VendaCarteiraObraInfo()
         With objVendaCarteiraObraInfo
-            ' When the view is both at BOF and at EOF, the returned info object stays blank.
-            If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+            ' When the view is at BOF or at EOF, the returned info object stays blank.
+            If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
                 .Id_vco = Me.Id_vco
                 .Idvc_vco = Me.Idvc_vco
                 .Empresa_vco = Me.Empresa_vco

@@ -450,9 +450,9 @@ Partial Public MustInherit Class _VendaCarteiraParcela
 
 	Public Function GetInfoData() As VendaCarteiraParcelaInfo
 		Dim objInfo As New VendaCarteiraParcelaInfo()
-		' A recordset with both EOF and BOF set, which is an empty recordset, returns an Info
-		' object holding only default values.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' A recordset with EOF or BOF set, which has no current row, returns an Info object
+		' holding only default values.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInfo.Id_vcp = Id_vcp
 			objInfo.Idvc_vcp = Idvc_vcp
 			objInfo.Parcela_vcp = Parcela_vcp

@@ -2667,14 +2667,14 @@ Public MustInherit Class _VendaCarteiraProcPag
 
 
 	''' <summary>
-	''' Copies the current row into a new info object. When the view is both at EOF and at BOF, no
-	''' row exists and an info object with default values is returned.
+	''' Copies the current row into a new info object. When the view is at EOF or at BOF, no row
+	''' is current and an info object with default values is returned.
 	''' </summary>
 	Public Function GetInfoData() As VendaCarteiraProcPagInfo
 
 		Dim vendaCarteiraProcPagInfo As VendaCarteiraProcPagInfo = new VendaCarteiraProcPagInfo
 
-		If Not ((Me.DefaultView.EOF) AndAlso (Me.DefaultView.BOF)) Then
+		If Not ((Me.DefaultView.EOF) OrElse (Me.DefaultView.BOF)) Then
 			vendaCarteiraProcPagInfo.Id_vcproc = Me.Id_vcproc
 			vendaCarteiraProcPagInfo.Idvc_vcproc = Me.Idvc_vcproc
 			vendaCarteiraProcPagInfo.Empresa_vcproc = Me.Empresa_vcproc

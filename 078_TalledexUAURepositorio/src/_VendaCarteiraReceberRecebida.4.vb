@@ -276,10 +276,10 @@ Partial Public MustInherit Class _VendaCarteiraReceberRecebida
         ' A new object is created on every call, so changes made by the caller never reach the
         ' recordset row.
         Dim objVendaCarteiraReceberRecebidaInfo As New VendaCarteiraReceberRecebidaInfo
-        ' The condition is false only when BOF and EOF are both true, that is, on an empty
-        ' recordset. In that case the method returns a new, unfilled info object instead of
+        ' The condition is false when BOF or EOF is true, that is, when there is no current
+        ' row. In that case the method returns a new, unfilled info object instead of
         ' raising an error.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objVendaCarteiraReceberRecebidaInfo.Id_vcr = Id_vcr
             objVendaCarteiraReceberRecebidaInfo.Idvc_vcr = Idvc_vcr

@@ -1179,9 +1179,9 @@ End Sub
         'Description: obtém informação do Business entity no modo 'Info' para úteis tratamentos.
         Dim objInfo As VendaCarteiraVendaInfo = New VendaCarteiraVendaInfo()
 
-        ' A recordset at both BOF and EOF has no current row. In that case a fresh Info comes
-        ' back with no values copied, and callers must not treat it as a loaded record.
-        If Not (Me.DefaultView.EOF() AndAlso Me.DefaultView.BOF()) Then
+        ' A recordset at BOF or EOF has no current row. In that case a fresh Info comes back
+        ' with no values copied, and callers must not treat it as a loaded record.
+        If Not (Me.DefaultView.EOF() OrElse Me.DefaultView.BOF()) Then
             objInfo.Id_vcv = Me.Id_vcv
 
             objInfo.Idvc_vcv = Me.Idvc_vcv

@@ -802,9 +802,9 @@ Public MustInherit Class _VendaClienteHist
 
 	Public Function GetInfoData As VendaClienteHistInfo
 		Dim info As new VendaClienteHistInfo()
-		' The block is skipped only when both EOF and BOF are true, which in ADO means the
-		' view has no rows. In that case an empty info object is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The block is skipped when EOF or BOF is true, which in ADO means the view has no
+		' current row. In that case an empty info object is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			info.Empresa_vch = Me.Empresa_vch
 			info.Obra_vch = Me.Obra_vch
 			info.NumVend_vch = Me.NumVend_vch

@@ -1404,9 +1404,9 @@ Public MustInherit Class _VendaClientes
 
         Dim obj As VendaClientesInfo = New VendaClientesInfo()
 	
-		' An empty recordset has both BOF and EOF true. In that case the returned object keeps its
-		' default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' A recordset with no current row has BOF or EOF true. In that case the returned object
+		' keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			obj.Empresa_cven = Me.Empresa_cven
 			obj.Num_CVen = Me.Num_CVen
 			obj.Obra_CVen = Me.Obra_CVen

@@ -2201,14 +2201,14 @@ Public MustInherit Class _VendaDescontoImposto
         End Sub
 #Region "Funções Internas"	
 	''' <summary>
-	''' Copies the current row into a new info object. When the view is at both BOF and EOF, as for
-	''' an empty view, nothing is copied and the info keeps its defaults.
+	''' Copies the current row into a new info object. When the view is at BOF or EOF, so that
+	''' there is no current row, nothing is copied and the info keeps its defaults.
 	''' </summary>
 	Public Function GetInfoData() As VendaDescontoImpostoInfo
 		Dim objInfo As VendaDescontoImpostoInfo = New VendaDescontoImpostoInfo()
 		
 		
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then	
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then	
 		objInfo.Empresa_vdi = Me.Empresa_vdi
 		objInfo.Obra_vdi = Me.Obra_vdi
 		objInfo.NumVend_vdi = Me.NumVend_vdi

@@ -2101,9 +2101,9 @@ Public MustInherit Class _VendaDescontoImpostoHist
 
     Public Function GetInfoData() As VendaDescontoImpostoHistInfo
         Dim objVendaDescontoImpostoHistInfo as VendaDescontoImpostoHistInfo = New VendaDescontoImpostoHistInfo()
-        ' This condition is false only when BOF and EOF are both true, which means the recordset
-        ' holds no rows. In that case an info with default values is returned.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' This condition is false when BOF or EOF is true, which means the recordset has no
+        ' current row. In that case an info with default values is returned.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objVendaDescontoImpostoHistInfo.Empresa_vdih = Me.Empresa_vdih
             objVendaDescontoImpostoHistInfo.Obra_vdih = Me.Obra_vdih
             objVendaDescontoImpostoHistInfo.NumVend_vdih = Me.NumVend_vdih

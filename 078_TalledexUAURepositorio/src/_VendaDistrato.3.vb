@@ -365,9 +365,9 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
     Public Function GetInfoData() As VendaDistratoInfo
 		Dim objVendaDistratoInfo As New VendaDistratoInfo
-		' The view is read unless it sits at both BOF and EOF, as it does on an empty set. In that
-		' case the returned info keeps the default value of every field.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The view is read only when it sits at neither BOF nor EOF, that is, on a current row.
+		' Otherwise the returned info keeps the default value of every field.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objVendaDistratoInfo.Empresa_vdd = Empresa_vdd
 			objVendaDistratoInfo.Obra_vdd = Obra_vdd
 			objVendaDistratoInfo.NumVend_vdd = NumVend_vdd

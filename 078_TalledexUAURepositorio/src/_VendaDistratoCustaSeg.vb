@@ -660,9 +660,10 @@ Public MustInherit Class _VendaDistratoCustaSeg
 
 	Public Function GetInfoData() As VendaDistratoCustaSegInfo
 		Dim info As VendaDistratoCustaSegInfo = New VendaDistratoCustaSegInfo()
-		' Fields are read unless EOF and BOF are both true, which for an ADO recordset means it
-		' holds no rows. In that case the info is returned with its default values.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' Fields are read only when neither EOF nor BOF is true; for an ADO recordset one of
+		' them is true when it has no current row. Otherwise the info is returned with its
+		' default values.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			info.Empresa_vdcs = Me.Empresa_vdcs
 			info.Obra_vdcs = Me.Obra_vdcs
 			info.NumVend_vdcs = Me.NumVend_vdcs

@@ -747,9 +747,9 @@ Public MustInherit Class _VendaDistratoDesconto
 
 		Dim objVendaDistratoDescontoInfo As VendaDistratoDescontoInfo = New VendaDistratoDescontoInfo()
 
-		' An empty recordset, with both BOF and EOF true, yields a new info holding default
+		' With no current row, with BOF or EOF true, it yields a new info holding default
 		' field values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objVendaDistratoDescontoInfo.Empresa_vdc = Empresa_vdc
 			objVendaDistratoDescontoInfo.Obra_vdc = Obra_vdc

@@ -1602,9 +1602,9 @@ Public MustInherit Class _VendaDistratoItens
 
 		Dim objInfo As VendaDistratoItensInfo = New VendaDistratoItensInfo()
 
-		' EOF and BOF are both true only when the recordset has no rows. In that case the returned
+		' EOF or BOF is true when the recordset has no current row. In that case the returned
 		' object keeps its default values.
-		If (Not DefaultView.EOF OrElse Not DefaultView.BOF) Then 
+		If (Not DefaultView.EOF AndAlso Not DefaultView.BOF) Then 
 
 			objInfo.Empresa_vdi = Me.Empresa_vdi
 			objInfo.Obra_vdi = Me.Obra_vdi

@@ -895,14 +895,14 @@ Public MustInherit Class _VendaDistratoParc
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the view is at both BOF and EOF,
-    ''' which is the case for an empty set, the info is returned with default values.
+    ''' Copies the current row into a new info object. When the view is at BOF or EOF, so
+    ''' that there is no current row, the info is returned with default values.
     ''' </summary>
     Public Function GetInfoData() As VendaDistratoParcInfo
 
         Dim info As VendaDistratoParcInfo = New VendaDistratoParcInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             info.Empresa_vdp = Me.Empresa_vdp
             info.Obra_vdp = Me.Obra_vdp

@@ -1468,9 +1468,9 @@ Public MustInherit Class _VendaDistratoParcPgto
 #Region "Captura Info"
     Public Function GetInfoData() As VendaDistratoParcPgtoInfo
         Dim retorno As VendaDistratoParcPgtoInfo = New VendaDistratoParcPgtoInfo()
-        ' Fields are copied unless the view is at BOF and EOF at once, which means it has no
-        ' rows. In that case a new info with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is at neither BOF nor EOF, which means it has
+        ' a current row. Otherwise a new info with default values is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             retorno.Empresa_vdpp = Me.Empresa_vdpp
             retorno.Obra_vdpp = Me.Obra_vdpp

@@ -5,19 +5,19 @@ Partial Public MustInherit Class _VendaHist
 
 	''' <summary>
 	''' Copies the current row of DefaultView into a new VendaHistInfo, one property per column,
-	''' with no other conversion. It never returns Nothing. For an empty recordset, the result is a
+	''' with no other conversion. It never returns Nothing. With no current row, the result is a
 	''' VendaHistInfo on which no property was assigned.
 	''' </summary>
 	Public Function GetInfoData() As VendaHistInfo
-		' This is created before the row check so that the empty-recordset path still has an
-		' object to return.
+		' This is created before the row check so that the no-row path still has an object
+		' to return.
 		Dim myInfoData As New VendaHistInfo
 
-		' The copy is skipped only when BOF and EOF are both true, which in ADO means the
-		' recordset holds no rows. If either flag is false, the current row's columns are read.
-		' DefaultView is cast to RecordsetClass twice here, so any other object in DefaultView
-		' raises InvalidCastException before a single field is copied.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The copy is skipped when BOF or EOF is true, which in ADO means the recordset has no
+		' current row. If both flags are false, the current row's columns are read. DefaultView
+		' is cast to RecordsetClass twice here, so any other object in DefaultView raises
+		' InvalidCastException before a single field is copied.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			' The key fields and every other line without an IsColumnNull test are read
 			' unconditionally. A null in any of these columns goes straight to the typed property.
 			' If one of these columns becomes nullable, switch its line to the IsColumnNull form
@@ -141,8 +141,8 @@ Partial Public MustInherit Class _VendaHist
 		End If
 
 		' The same instance is returned whether or not the row was copied. A caller that must tell
-		' an empty recordset apart from a real row has to check BOF and EOF itself, since the
-		' returned object does not show it.
+		' a missing row apart from a real row has to check BOF and EOF itself, since the returned
+		' object does not show it.
 		Return myInfoData
 	End Function
 

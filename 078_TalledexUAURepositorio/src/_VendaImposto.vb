@@ -1620,7 +1620,7 @@ Public MustInherit Class _VendaImposto
         Dim pVendaImpostoInfo As New VendaImpostoInfo()
 
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             
             pVendaImpostoInfo.Empresa_vimp = Me.Empresa_vimp
 

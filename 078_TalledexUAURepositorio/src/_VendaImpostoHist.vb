@@ -1640,9 +1640,8 @@ End Sub
     Public Function GetInfoData() As VendaImpostoHistInfo
         Dim objVendaImpostoHistInfo As VendaImpostoHistInfo
         objVendaImpostoHistInfo = New VendaImpostoHistInfo()
-        ' EOF and BOF are both true only when the loaded set has no rows. In that case nothing is
-        ' copied.
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        ' EOF or BOF is true when there is no current row. In that case nothing is copied.
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objVendaImpostoHistInfo.Empresa_vimph = Me.Empresa_vimph
             objVendaImpostoHistInfo.Obra_vimph = Me.Obra_vimph
             objVendaImpostoHistInfo.NumVend_vimph = Me.NumVend_vimph

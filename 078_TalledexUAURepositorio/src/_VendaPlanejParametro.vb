@@ -2194,9 +2194,9 @@ Public MustInherit Class _VendaPlanejParametro
 	Public Function GetInfoData() as VendaPlanejParametroInfo
 		Dim objVendaPlanejParametroInfo As New VendaPlanejParametroInfo
 
-		' Fields are read unless EOF and BOF are both set, which is the state of an empty
-		' view. In that case the returned info holds only defaults.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF _
+		' Fields are read only when neither EOF nor BOF is set, that is, when there is a
+		' current row. Otherwise the returned info holds only defaults.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF _
 		Then
 
 			'Chaves

@@ -1346,9 +1346,9 @@ Public MustInherit Class _VendaPropostaVenda
 
            Dim objVendaPropostaVendaInfo As New VendaPropostaVendaInfo
 
-           ' Fields are copied unless the view is at both BOF and EOF, which means the recordset
-           ' is empty. In that case, a blank info object is returned.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' Fields are copied only when there is a current row, that is, when the view is at
+           ' neither BOF nor EOF. Otherwise, a blank info object is returned.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                objVendaPropostaVendaInfo.Num_vpv = Me.Num_vpv
                objVendaPropostaVendaInfo.Empresa_vpv = Me.Empresa_vpv
                objVendaPropostaVendaInfo.Obra_vpv = Me.Obra_vpv

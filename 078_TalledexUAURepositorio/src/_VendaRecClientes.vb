@@ -957,14 +957,14 @@ Public MustInherit Class _VendaRecClientes
     End Sub
 
     ''' <summary>
-    ''' Returns an info with default values when the view is at both BOF and EOF, which is the case
-    ''' for an empty row set. Otherwise it copies the current row.
+    ''' Returns an info with default values when the view is at BOF or EOF, which is the case when
+    ''' there is no current row. Otherwise it copies the current row.
     ''' </summary>
     Public Function GetInfoData() As VendaRecClientesInfo
 
         Dim objVendaRecClientesInfo As New VendaRecClientesInfo()
 
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objVendaRecClientesInfo.Empresa_vrc = Empresa_vrc
             objVendaRecClientesInfo.Num_Vrc = Num_Vrc
             objVendaRecClientesInfo.Obra_Vrc = Obra_Vrc

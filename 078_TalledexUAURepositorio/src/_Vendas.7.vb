@@ -402,11 +402,11 @@ Partial Public MustInherit Class _Vendas
         Dim objInfoData As New VendasInfo
 
 
-        ' The block is skipped only when EOF and BOF are both true, which in ADO means the view
-        ' holds no rows. On an empty view the method still returns a new VendasInfo with every
-        ' field at its default and never returns Nothing, so a caller cannot test the result
-        ' against Nothing to find out whether a sale was read.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' The block is skipped when EOF or BOF is true, which in ADO means the view has no
+        ' current row. Then the method still returns a new VendasInfo with every field at its
+        ' default and never returns Nothing, so a caller cannot test the result against Nothing
+        ' to find out whether a sale was read.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             ' Empresa_ven, Obra_Ven and Num_Ven are copied without a null check, like the other
             ' unguarded lines further down. They are read through their typed properties whatever
             ' the column holds. Wrapping one of them in IsColumnNull would replace whatever the

@@ -539,9 +539,10 @@ Public MustInherit Class _VendasBloqManut
 
         objVendasBloqManutInfo = New VendasBloqManutInfo()
 
-        ' Fields are copied unless the view is both at EOF and at BOF, that is unless it is
-        ' empty. An empty view returns an info object with no values set.
-        If (Not Me.DefaultView.EOF Or Not Me.DefaultView.BOF) Then
+        ' Fields are copied only when the view is at neither EOF nor BOF, that is, only
+        ' when it has a current row. Otherwise an info object with no values set is
+        ' returned.
+        If (Not Me.DefaultView.EOF And Not Me.DefaultView.BOF) Then
 
             objVendasBloqManutInfo.Empresa_vbloq = Empresa_vbloq
 

@@ -187,9 +187,9 @@ End Sub
    Public Function GetInfoData() As VendasConfigRecebiveisInfo
    	Dim objVendasConfigRecebiveisInfo As VendasConfigRecebiveisInfo = New VendasConfigRecebiveisInfo
 
-       ' An empty info object is returned only when the set is at both BOF and EOF, which in ADO
-       ' means it holds no rows.
-       If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+       ' An empty info object is returned when the set is at BOF or EOF, which in ADO means it
+       ' has no current row.
+       If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 	
 		objVendasConfigRecebiveisInfo.Empresa_vcr = Empresa_vcr
 	

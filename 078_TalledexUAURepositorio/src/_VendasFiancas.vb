@@ -1743,9 +1743,9 @@ Public MustInherit Class _VendasFiancas
 
         Dim info As VendasFiancasInfo = New VendasFiancasInfo()
 
-        ' EOF and BOF together mean the recordset holds no rows. In that case the caller gets an
+        ' EOF or BOF means the recordset has no current row. In that case the caller gets an
         ' info with default values rather than an exception.
-        If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
             Return info
         End If
 

@@ -1315,13 +1315,13 @@ Public MustInherit Class _VendasFinanciamentoImobiliario
 		
     #Region "GetInfoData"
     ''' <summary>
-    ''' Returns an empty Info only when the recordset is at both BOF and EOF, that is, when it has
-    ''' no rows. Otherwise the current row is copied, and null nullable columns are left unset in
-    ''' the Info.
+    ''' Returns an empty Info when the recordset is at BOF or EOF, that is, when it has no current
+    ''' row. Otherwise the current row is copied, and null nullable columns are left unset in the
+    ''' Info.
     ''' </summary>
     Public Function GetInfoData() As VendasFinanciamentoImobiliarioInfo
         Dim objInfo as New VendasFinanciamentoImobiliarioInfo()
-		If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+		If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
             objInfo.Empresa_vfi = Empresa_vfi
             objInfo.Obra_vfi = Obra_vfi
             objInfo.NumVen_vfi = NumVen_vfi

@@ -3101,9 +3101,9 @@ Public MustInherit Class _VendasLogParc
 
 		Dim objVendasLogParcInfo As VendasLogParcInfo = New VendasLogParcInfo()
 
-		' The copy is skipped only when EOF and BOF are both true, which is an empty set. In
-		' that case the result is an info object with its default values.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' The copy is skipped when EOF or BOF is true, that is, when there is no current
+		' row. In that case the result is an info object with its default values.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objVendasLogParcInfo.Empresa_vlp = Me.Empresa_vlp
 			objVendasLogParcInfo.NumVen_Vlp = Me.NumVen_Vlp
 			objVendasLogParcInfo.Obra_Vlp = Me.Obra_Vlp

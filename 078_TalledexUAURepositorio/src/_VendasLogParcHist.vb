@@ -3093,10 +3093,10 @@ Public MustInherit Class _VendasLogParcHist
         ' A new info object is returned on every call, never Nothing, even when there is no
         ' row.
         Dim objInfo As New VendasLogParcHistInfo()
-        ' The test fails only when BOF and EOF are both true, which ADO reports for an empty
-        ' recordset. In that case the returned object carries only defaults. In every other
-        ' case the fields are read from the row the cursor is on.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The test fails when BOF or EOF is true, which ADO reports when there is no current
+        ' row. In that case the returned object carries only defaults. Otherwise the fields
+        ' are read from the row the cursor is on.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objInfo.Empresa_vlp = Me.Empresa_vlp
             objInfo.Obra_Vlp = Me.Obra_Vlp
             objInfo.NumVen_Vlp = Me.NumVen_Vlp

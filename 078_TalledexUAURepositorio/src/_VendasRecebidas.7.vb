@@ -13,14 +13,14 @@ Partial Public MustInherit Class _VendasRecebidas
     ''' </summary>
     Public Function GetInfoData() As VendasRecebidasInfo
 
-        ' Created before the guard, so the caller always gets an object and never Nothing. For
-        ' an empty recordset every property keeps whatever value the constructor left it.
+        ' Created before the guard, so the caller always gets an object and never Nothing.
+        ' With no current row every property keeps whatever value the constructor left it.
         Dim objInfo As New VendasRecebidasInfo()
 
-        ' The block is skipped only when EOF and BOF are both true, which in ADO means the
-        ' recordset has no rows. A cursor moved past the last row of a non-empty recordset has
-        ' EOF true but BOF false, so it still enters the block.
-        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+        ' The block is skipped when EOF or BOF is true, which in ADO means the recordset has
+        ' no current row. That includes a cursor moved past the last row of a non-empty
+        ' recordset.
+        If Not (DefaultView.EOF OrElse DefaultView.BOF) Then
 
             ' The three key columns are copied without a null check, so the code relies on
             ' them always being populated.
@@ -481,8 +481,8 @@ Partial Public MustInherit Class _VendasRecebidas
 
         End If
 
-        ' This point is reached on both paths, so an empty recordset returns the untouched
-        ' object rather than failing.
+        ' This point is reached on both paths, so with no current row the untouched object
+        ' is returned rather than failing.
         Return objInfo
 
     End Function

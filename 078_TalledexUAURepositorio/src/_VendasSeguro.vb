@@ -781,9 +781,9 @@ Public MustInherit Class _VendasSeguro
 
 	Public Function GetInfoData() As VendasSeguroInfo
 		Dim objVendasSeguroInfo As New VendasSeguroInfo
-		' This is false only when the view is both EOF and BOF, as for an empty set. In that
-		' case a VendasSeguroInfo with default values is returned, not Nothing.
-		If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+		' This is false when the view is at EOF or BOF, that is, when there is no current
+		' row. In that case a VendasSeguroInfo with default values is returned, not Nothing.
+		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 			objVendasSeguroInfo.Empresa_vseg = Me.Empresa_vseg
 			objVendasSeguroInfo.Obra_vseg = Me.Obra_vseg
 			objVendasSeguroInfo.NumVend_vseg = Me.NumVend_vseg

@@ -821,9 +821,9 @@ Public MustInherit Class _VendasSeguroHist
 
 		Dim _objVendasSeguroHistInfo As VendasSeguroHistInfo = New VendasSeguroHistInfo
 
-		' Values are copied unless the view is both at EOF and at BOF, which is the case when
-		' there are no rows. On an empty view the returned Info keeps all default values.
-		If Not (Me.DefaultView.EOF) OrElse Not (Me.DefaultView.BOF) Then
+		' Values are copied only when the view is at neither EOF nor BOF, that is, when there
+		' is a current row. Otherwise the returned Info keeps all default values.
+		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
 			_objVendasSeguroHistInfo.Empresa_vsegh = Me.Empresa_vsegh
 			_objVendasSeguroHistInfo.Obra_vsegh = Me.Obra_vsegh
 			_objVendasSeguroHistInfo.NumVend_vsegh = Me.NumVend_vsegh

@@ -663,17 +663,17 @@ Public MustInherit Class _VendasVinculo
 	End Sub
 	    
 	''' <summary>
-	''' Always returns a new object. Fields are copied unless the view is at both BOF and EOF, which
-	''' happens with an empty rowset. In that case the caller gets an object with default values,
-	''' not Nothing.
+	''' Always returns a new object. Fields are copied only when there is a current row, that is,
+	''' when the view is at neither BOF nor EOF. Otherwise the caller gets an object with default
+	''' values, not Nothing.
 	''' </summary>
 	Public Function GetInfoData() As VendasVinculoInfo	    
 	    'Inicializa o objeto que retornará como esperado
 	    Dim objVendasVinculo As VendasVinculoInfo = new VendasVinculoInfo()
 	    
-	    ' The OrElse makes the copy happen whenever either flag is False. Only both flags True
+	    ' The AndAlso makes the copy happen only when both flags are False. Either flag True
 	    ' skips it.
-	    If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then 
+	    If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then 
 	    
 				objVendasVinculo.EmpresaLink_vvc = Me.EmpresaLink_vvc			    
 				objVendasVinculo.ObraLink_vvc = Me.ObraLink_vvc			    

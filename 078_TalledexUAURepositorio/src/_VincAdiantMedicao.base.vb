@@ -1373,9 +1373,9 @@ Public MustInherit Class _VincAdiantMedicao
 	
 		Dim obj As New VincAdiantMedicaoInfo()
 
-	    ' The condition is false only when the view is both BOF and EOF, that is, when it has
-	    ' no rows. In that case a blank info object is returned.
-	    If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	    ' The condition is false when the view is at BOF or EOF, that is, when it has no
+	    ' current row. In that case a blank info object is returned.
+	    If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 				obj.Empresa_AdMed = Empresa_AdMed
 				obj.Contrato_AdMed = Contrato_AdMed

@@ -1035,9 +1035,9 @@ Public MustInherit Class _VincControleNormas
 	Public Function GetInfoData() As VincControleNormasInfo
 		Dim Obj As VincControleNormasInfo = New VincControleNormasInfo
 		
-		' This is false only when the view is both BOF and EOF, which means no rows. In that
+		' This is false when the view is at BOF or EOF, which means no current row. In that
 		' case an info object with no values set is returned.
-		If (Not MyBase.DefaultView.EOF OrElse _ 
+		If (Not MyBase.DefaultView.EOF AndAlso _ 
 					Not MyBase.DefaultView.BOF) Then 
 			
 			' Num_vnt, NumContNorma_vnt and Origem_vnt are copied without a null check.

@@ -959,9 +959,9 @@ Public MustInherit Class _VincDesViab
 
 		Dim objVincDesViabInfo As VincDesViabInfo = New VincDesViabInfo()
 
-		' Reads the current row unless both EOF and BOF are set. On an empty recordset it returns
-		' an info object with no values assigned.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' Reads the current row only when neither EOF nor BOF is set. Otherwise it returns an
+		' info object with no values assigned.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 
 			objVincDesViabInfo.CodCatViab_vdv = Me.CodCatViab_vdv
 

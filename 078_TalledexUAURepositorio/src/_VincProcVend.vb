@@ -499,12 +499,12 @@ Public MustInherit Class _VincProcVend
     End Sub
 
     ''' <summary>
-    ''' On an empty recordset (BOF and EOF both true), this returns a new info object with default
-    ''' values instead of reading fields.
+    ''' With no current row (BOF or EOF true), this returns a new info object with default values
+    ''' instead of reading fields.
     ''' </summary>
     Public Function GetInfoData() As VincProcVendInfo
         Dim objVincProcVendInfo As VincProcVendInfo = New VincProcVendInfo
-        If (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
         Else
             objVincProcVendInfo.Empresa_Vpv = Me.Empresa_Vpv
             objVincProcVendInfo.Venda_Vpv = Me.Venda_Vpv

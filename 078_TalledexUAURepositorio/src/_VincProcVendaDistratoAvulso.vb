@@ -1359,9 +1359,9 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
 
         Dim objVincProcVendaDistratoAvulsoInfo As New VincProcVendaDistratoAvulsoInfo()
 
-        ' Both EOF and BOF set means an empty recordset. An empty info object is returned in
+        ' EOF or BOF set means there is no current row. An empty info object is returned in
         ' that case.
-        If Me.DefaultView.EOF And Me.DefaultView.BOF Then
+        If Me.DefaultView.EOF Or Me.DefaultView.BOF Then
 
         Else
 

@@ -1739,9 +1739,9 @@ Public MustInherit Class _VinculoAdiantamentoComissao
 
 		Dim objVinculoAdiantamentoComissao As VinculoAdiantamentoComissaoInfo = New VinculoAdiantamentoComissaoInfo()
 
-		' The fields are copied unless the view is both BOF and EOF, which is the empty-set
-		' case; there the returned Info keeps its default values.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The fields are copied only when the view is at neither BOF nor EOF, that is, when
+		' there is a current row; otherwise the returned Info keeps its default values.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 			objVinculoAdiantamentoComissao.NumAdc_vac = NumAdc_vac
 			objVinculoAdiantamentoComissao.EmpresaCrtc_vac = EmpresaCrtc_vac

@@ -331,9 +331,9 @@ Public MustInherit Class _VinculoCategoriaWorkFlow
         Dim objRetorno As VinculoCategoriaWorkFlowInfo
         objRetorno = New VinculoCategoriaWorkFlowInfo
 
-        ' Fields are copied unless the view is at BOF and EOF together, which is the case when
-        ' there are no rows. In that case the info comes back holding its default values.
-        If Not DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is at neither BOF nor EOF, that is, when there
+        ' is a current row. Otherwise the info comes back holding its default values.
+        If Not DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objRetorno.Num_vcwf = Num_vcwf
             objRetorno.Tipo_vcwf = Tipo_vcwf
         End If

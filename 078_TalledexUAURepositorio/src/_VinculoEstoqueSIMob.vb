@@ -2954,9 +2954,10 @@ Public MustInherit Class _VinculoEstoqueSIMob
 
         Dim objVinculoEstoqueSI As New VinculoEstoqueSIMobInfo
 
-        ' The copy runs unless the view is at both BOF and EOF, which is the empty case. Then
-        ' a new VinculoEstoqueSIMobInfo is returned with no values copied.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' The copy runs only when the view is at neither BOF nor EOF, that is, when there is
+        ' a current row. Otherwise a new VinculoEstoqueSIMobInfo is returned with no values
+        ' copied.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             ' The first eleven columns and Percent_reitensSi are copied without a null check.
             objVinculoEstoqueSI.NumVinc_reitensSI = Me.NumVinc_reitensSI
             objVinculoEstoqueSI.NumReqEst_reitensSi = Me.NumReqEst_reitensSi

@@ -1289,9 +1289,9 @@ Public MustInherit Class _VinculoNotaVenda
 
         Dim objVinculoNotaVendaInfo As VinculoNotaVendaInfo = New VinculoNotaVendaInfo
 
-        ' The condition is false only when both EOF and BOF are set, that is when the set has
-        ' no rows. In that case an empty info object is returned.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' The condition is false when EOF or BOF is set, that is when there is no current
+        ' row. In that case an empty info object is returned.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
             objVinculoNotaVendaInfo.EmpresaNf_Vnv = EmpresaNf_Vnv
             objVinculoNotaVendaInfo.NumVen_Vnv = NumVen_Vnv

@@ -176,14 +176,14 @@ Partial Class _VinculoNotaVendaParcela
 #Region " Funções Auxiliares "
 
     ''' <summary>
-    ''' With no rows, where both BOF and EOF hold, this returns an info with default values instead
-    ''' of Nothing.
+    ''' With no current row, where BOF or EOF holds, this returns an info with default values
+    ''' instead of Nothing.
     ''' </summary>
     Public Function GetInfoData() As VinculoNotaVendaParcelaInfo
 
         Dim objVinculoNotaVendaParcelaInfo As New VinculoNotaVendaParcelaInfo
 
-        If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+        If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             objVinculoNotaVendaParcelaInfo.Num_vnvp = Me.Num_vnvp
             objVinculoNotaVendaParcelaInfo.Empresa_vnvp = Me.Empresa_vnvp
             objVinculoNotaVendaParcelaInfo.NumNF_vnvp = Me.NumNF_vnvp

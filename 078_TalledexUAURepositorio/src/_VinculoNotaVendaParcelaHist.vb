@@ -794,17 +794,17 @@ Public MustInherit Class _VinculoNotaVendaParcelaHist
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. When the recordset is empty, with both
-    ''' BOF and EOF true, it returns an info object with default values.
+    ''' Copies the current row into a new info object. When the recordset has no current row,
+    ''' with BOF or EOF true, it returns an info object with default values.
     ''' </summary>
     Public Function GetInfoData() As VinculoNotaVendaParcelaHistInfo
 
         Dim objVinculoNotaVendaParcelaHistInfo As New VinculoNotaVendaParcelaHistInfo
 
 
-        ' The condition is false only when both BOF and EOF are set, which is the
-        ' empty-recordset case.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when BOF or EOF is set, that is, when there is
+        ' no current row.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objVinculoNotaVendaParcelaHistInfo.Num_vnvp = Me.Num_vnvp
             objVinculoNotaVendaParcelaHistInfo.NumVhist_vnvp = Me.NumVhist_vnvp
             objVinculoNotaVendaParcelaHistInfo.NumParc_vnvp = Me.NumParc_vnvp

@@ -2541,9 +2541,9 @@ Public MustInherit Class _VinculoRecebePgtoDivAcompContratoVenda
 
         Dim objVinculoRecebePgtoDivAcompContratoVendaInfo as New VinculoRecebePgtoDivAcompContratoVendaInfo()
 
-        ' EOF and BOF together mean there are no rows. In that case an Info object with no field
-        ' assigned is returned, never Nothing, so a Nothing check cannot detect an empty result.
-        If Not(MyClass.DefaultView.EOF and MyClass.DefaultView.BOF) Then
+        ' EOF or BOF means there is no current row. In that case an Info object with no field
+        ' assigned is returned, never Nothing, so a Nothing check cannot detect a missing row.
+        If Not(MyClass.DefaultView.EOF or MyClass.DefaultView.BOF) Then
 
 			objVinculoRecebePgtoDivAcompContratoVendaInfo.EmpresaRpd_rpdacv = Me.EmpresaRpd_rpdacv
 			objVinculoRecebePgtoDivAcompContratoVendaInfo.NumRecebRpd_rpdacv = Me.NumRecebRpd_rpdacv

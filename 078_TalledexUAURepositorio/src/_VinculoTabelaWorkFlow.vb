@@ -401,9 +401,9 @@ Public MustInherit Class _VinculoTabelaWorkFlow
     Public Function GetInfoData() As VinculoTabelaWorkFlowInfo
         Dim objVinculoTabelaWorkFlowInfo As VinculoTabelaWorkFlowInfo = New VinculoTabelaWorkFlowInfo()
 
-        ' Fields are copied unless the view is at both BOF and EOF, as with an empty set. In
-        ' that case the returned object keeps its default values.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when there is a current row, that is, when the view is at
+        ' neither BOF nor EOF. Otherwise the returned object keeps its default values.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objVinculoTabelaWorkFlowInfo.Num_vtwf = Me.Num_vtwf
 

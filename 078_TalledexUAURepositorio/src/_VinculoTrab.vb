@@ -810,9 +810,9 @@ Public MustInherit Class _VinculoTrab
 #Region "Get Information Data"
 	Public Function GetInfoData() As VinculoTrabInfo
 		Dim objVinculoTrabInfo As New VinculoTrabInfo()
-		' When both EOF and BOF are set, as for an empty set, the returned info keeps its default
-		' values.
-		If DefaultView.EOF = false OrElse DefaultView.BOF = false  Then
+		' When EOF or BOF is set, so that there is no current row, the returned info keeps its
+		' default values.
+		If DefaultView.EOF = false AndAlso DefaultView.BOF = false  Then
 			objVinculoTrabInfo.Codigo_VincT = Me.Codigo_VincT
 			objVinculoTrabInfo.Descricao_VincT = Me.Descricao_VincT
 		End If

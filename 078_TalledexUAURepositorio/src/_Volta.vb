@@ -1388,16 +1388,16 @@ Public MustInherit Class _Volta
 	End Sub
 	
 	''' <summary>
-	''' Copies the current row into a new VoltaInfo. When the view is empty, the Info comes back
-	''' with nothing set.
+	''' Copies the current row into a new VoltaInfo. When the view has no current row, the Info
+	''' comes back with nothing set.
 	''' </summary>
 	Public Function GetInfoData() As VoltaInfo	 
 
 		Dim InfoData As New VoltaInfo()	 
 
 
-		' This is false only when EOF and BOF are both true, which is the empty case.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then 
+		' This is false when EOF or BOF is true, that is, when there is no current row.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then 
 
 			InfoData.Empresa_vo = Empresa_vo 
 

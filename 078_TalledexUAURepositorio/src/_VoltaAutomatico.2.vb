@@ -219,7 +219,7 @@ Partial Public Class _VoltaAutomatico
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info. If the view has no rows at all, the info comes
+    ''' Copies the current row into a new info. If the view has no current row, the info comes
     ''' back with its defaults. NULL columns are not copied, so the info keeps its own default
     ''' for them.
     ''' </summary>
@@ -228,8 +228,8 @@ Partial Public Class _VoltaAutomatico
         Dim objVoltaAutomaticoInfo As VoltaAutomaticoInfo
         objVoltaAutomaticoInfo = New VoltaAutomaticoInfo()
 
-        ' The test is false only when EOF and BOF are both true.
-        If Not (DefaultView.EOF) OrElse Not (DefaultView.BOF) Then
+        ' The test is false when EOF or BOF is true.
+        If Not (DefaultView.EOF) AndAlso Not (DefaultView.BOF) Then
 
             objVoltaAutomaticoInfo.Num_va = Num_va
 

@@ -1128,9 +1128,8 @@ Public MustInherit Class _VoltaLogExecucao
 
     Public Function GetInfoData() As VoltaLogExecucaoInfo
         Dim objVoltaLogExecucaoInfo As VoltaLogExecucaoInfo = New VoltaLogExecucaoInfo()
-        ' The block is skipped only when EOF and BOF are both set, which is the empty-recordset
-        ' case.
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        ' The block is skipped when EOF or BOF is set, that is, when there is no current row.
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objVoltaLogExecucaoInfo.Empresa_vle = Me.Empresa_vle
             objVoltaLogExecucaoInfo.Obra_vle = Me.Obra_vle
             objVoltaLogExecucaoInfo.Mes_vle = Me.Mes_vle

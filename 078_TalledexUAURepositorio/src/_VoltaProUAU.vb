@@ -1833,9 +1833,9 @@ Public MustInherit Class _VoltaProUAU
 	''' </summary>
 	Public Function GetInfoData() As VoltaProUAUInfo
 		Dim ObjVoltaProUAU As VoltaProUAUInfo = new VoltaProUAUInfo()
-		' An empty recordset is at EOF and BOF together. In that case the object is returned
-		' with its default values and no column is read.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then 
+		' A recordset with no current row is at EOF or BOF. In that case the object is
+		' returned with its default values and no column is read.
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then 
 			ObjVoltaProUAU.Empresa_vop = Me.Empresa_vop
 			ObjVoltaProUAU.Obra_vop = Me.Obra_vop
 			ObjVoltaProUAU.Mes_vop = Me.Mes_vop

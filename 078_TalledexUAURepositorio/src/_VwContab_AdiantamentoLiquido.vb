@@ -1457,9 +1457,10 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
     ''' </summary>
     Public Function GetInfoData() As VwContab_AdiantamentoLiquidoInfo
         Dim objVwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo = New VwContab_AdiantamentoLiquidoInfo()
-        ' The object is filled unless EOF and BOF hold at the same time, which is the state of an
-        ' empty ADO recordset. In that case an info object with default values is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The object is filled only when neither EOF nor BOF holds; an ADO recordset sets one of
+        ' them when it has no current row. Otherwise an info object with default values is
+        ' returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' Non-nullable columns are copied without a null test, matching the direct copies in
             ' AddNew.

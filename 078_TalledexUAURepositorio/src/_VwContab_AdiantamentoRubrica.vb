@@ -2039,9 +2039,9 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 		Public Function GetInfoData() as VwContab_AdiantamentoRubricaInfo
 			Dim objVwContab_AdiantamentoRubricaInfo as new VwContab_AdiantamentoRubricaInfo
     		
-			' The test fails only when EOF and BOF are both set, as in an empty set. The info is
-			' then returned with its default values.
-			If not Me.DefaultView.EOF = True OrElse not Me.DefaultView.BOF = True Then
+			' The test fails when EOF or BOF is set, that is, when there is no current row. The
+			' info is then returned with its default values.
+			If not Me.DefaultView.EOF = True AndAlso not Me.DefaultView.BOF = True Then
 				objVwContab_AdiantamentoRubricaInfo.Liquido = Liquido
 				objVwContab_AdiantamentoRubricaInfo.EmpresaLot = EmpresaLot
 			' For a null column the info property is left unset. The column is already null, so

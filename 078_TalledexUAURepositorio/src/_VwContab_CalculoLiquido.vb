@@ -3701,9 +3701,9 @@ Public MustInherit Class _VwContab_CalculoLiquido
 	Public Function GetInfoData() As VwContab_CalculoLiquidoInfo
 		
 		Dim objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo = New VwContab_CalculoLiquidoInfo()
-		' Copying is skipped only when EOF and BOF are both true, which in ADODB means the set
-		' has no rows. An empty set returns an Info in its constructor state.
-		If (Not (DefaultView.EOF) OrElse Not (DefaultView.BOF)) Then
+		' Copying is skipped when EOF or BOF is true, which in ADODB means the set has no
+		' current row. Then an Info in its constructor state is returned.
+		If (Not (DefaultView.EOF) AndAlso Not (DefaultView.BOF)) Then
 			
 			' Liquido, DataFolha, TipoFolha, Cod_pes, Reintegrado, Tipo, Ord, NumCapRH,
 			' NumResFer and ContabilizaPagadora_CapEmp are read without a null check, matching

@@ -3852,9 +3852,9 @@ RestaurarPosicaoFiltro()
     Dim myVwContab_CalculoRubricaInfo As New VwContab_CalculoRubricaInfo
 
 
-        ' The block is skipped only when EOF and BOF are both true, which in ADO means there
-        ' are no rows. In that case the returned info has no field assigned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block is skipped when EOF or BOF is true, which in ADO means there is no
+        ' current row. In that case the returned info has no field assigned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             ' The same eleven columns that AddNew copies without a null check are read here
             ' without one. A null in any of them is not carried over as a null.

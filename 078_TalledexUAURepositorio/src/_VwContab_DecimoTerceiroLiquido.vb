@@ -1589,15 +1589,15 @@ Inherits SqlClientEntity
     End Sub
     
     ''' <summary>
-    ''' Returns a new info object on every call. An empty view yields one holding only default
-    ''' values.
+    ''' Returns a new info object on every call. With no current row it yields one holding
+    ''' only default values.
     ''' </summary>
     Public Function GetInfoData() As VwContab_DecimoTerceiroLiquidoInfo
         Dim objVwContab_DecimoTerceiroLiquidoInfo as New VwContab_DecimoTerceiroLiquidoInfo()
         
-        ' Copying is skipped only when the view is at BOF and EOF at once, which is the empty
-        ' case. Otherwise a populated info is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Copying is skipped when the view is at BOF or EOF, that is, when there is no
+        ' current row. Otherwise a populated info is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             
             ' These columns are copied without a null test, like their counterparts in AddNew.
             objVwContab_DecimoTerceiroLiquidoInfo.Liquido = Me.Liquido

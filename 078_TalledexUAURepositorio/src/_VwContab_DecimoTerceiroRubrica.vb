@@ -2987,15 +2987,15 @@ Partial Public MustInherit Class _VwContab_DecimoTerceiroRubrica
 
 
 		''' <summary>
-		''' Copies the current row into a new info object. The copy is skipped only when both
-		''' Eof and Bof are set, which for an ADO recordset means no rows; an info with default
+		''' Copies the current row into a new info object. The copy is skipped when Eof or Bof
+		''' is set, which for an ADO recordset means no current row; an info with default
 		''' values is then returned.
 		''' </summary>
 		Public Function GetInfoData() As VwContab_DecimoTerceiroRubricaInfo
 
 			Dim objVwContab_DecimoTerceiroRubricaInfo As VwContab_DecimoTerceiroRubricaInfo = New VwContab_DecimoTerceiroRubricaInfo()
 
-			If Not Me.DefaultView.Eof Or Not Me.DefaultView.Bof Then
+			If Not Me.DefaultView.Eof And Not Me.DefaultView.Bof Then
 				objVwContab_DecimoTerceiroRubricaInfo.Liquido = Me.Liquido
 				objVwContab_DecimoTerceiroRubricaInfo.EmpresaLot = Me.EmpresaLot
 				' For a NULL column the info field is not assigned and keeps the info object's

@@ -2024,9 +2024,9 @@ Public MustInherit Class _VwContab_FeriasLiquido
 
 	Public Function GetInfoData() As VwContab_FeriasLiquidoInfo
 		Dim objInfo As New VwContab_FeriasLiquidoInfo()
-		' The condition is false only when EOF and BOF are both true, which ADO reports for an
-		' empty recordset. In that case a default-valued info is returned.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' The condition is false when EOF or BOF is true, which ADO reports when there is no
+		' current row. In that case a default-valued info is returned.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			objInfo.Liquido = Me.Liquido
 			objInfo.EmpresaLot = Me.EmpresaLot
 			' NULL columns are not assigned on objInfo, so those members keep the info's default

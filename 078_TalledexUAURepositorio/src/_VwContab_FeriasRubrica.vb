@@ -1526,9 +1526,9 @@ Public MustInherit Class _VwContab_FeriasRubrica
 		''' </summary>
 		Public Function GetInfoData() As VwContab_FeriasRubricaInfo
 			Dim objInfo As New VwContab_FeriasRubricaInfo()
-			' In ADO, EOF and BOF are both true only when the view holds no rows. Only then is the
-			' copy skipped, and the returned object keeps its constructor defaults.
-			If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+			' In ADO, EOF or BOF is true when the view has no current row. Only then is the copy
+			' skipped, and the returned object keeps its constructor defaults.
+			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				' Columns read without an IsColumnNull check are the same ones AddNew copies
 				' without a check.
 				objInfo.Liquido = Liquido

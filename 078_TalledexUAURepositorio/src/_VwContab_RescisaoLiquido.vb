@@ -1369,9 +1369,9 @@ Inherits SqlClientEntity
 	Public Function GetInfoData() As VwContab_RescisaoLiquidoInfo
 
 		Dim objInfo As New VwContab_RescisaoLiquidoInfo
-		' BOF and EOF together mean no rows are loaded. In that case the new info object is
-		' returned with its default values.
-		If Me.DefaultView.EOF AndAlso Me.DefaultView.BOF Then
+		' BOF or EOF means no row is current. In that case the new info object is returned
+		' with its default values.
+		If Me.DefaultView.EOF OrElse Me.DefaultView.BOF Then
 			Return objInfo
 		End If
 

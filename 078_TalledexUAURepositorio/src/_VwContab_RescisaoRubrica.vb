@@ -2888,13 +2888,13 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 	End Sub
 
 	''' <summary>
-	''' Returns a new info filled from the current row. When the recordset is at BOF and EOF
-	''' together (empty, or no current row), the fresh info is returned with nothing copied.
+	''' Returns a new info filled from the current row. When the recordset is at BOF or EOF
+	''' (empty, or no current row), the fresh info is returned with nothing copied.
 	''' </summary>
 	Public Function GetInfoData() As VwContab_RescisaoRubricaInfo
 		Dim objInfo As New VwContab_RescisaoRubricaInfo()
-		' Because of the OrElse, the copy is skipped only when both flags are set at once.
-		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
+		' Because of the AndAlso, the copy is skipped when either flag is set.
+		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			' Required columns are copied from the row without a null check.
 			objInfo.Liquido = Liquido
 			' A null optional column is not copied, so the info keeps its own value for it.

@@ -1602,9 +1602,9 @@ Public MustInherit Class _Webhook
 
 		Dim objWebhookInfo AS WebhookInfo = New WebhookInfo()
 
-		' The copy is skipped only when the recordset is both past the end and before the start,
-		' as in an empty recordset. In that case the returned object has no values set.
-		If Not MyBase.DefaultView.EOF OrElse Not MyBase.DefaultView.BOF Then
+		' The copy is skipped when the recordset is past the end or before the start, that is,
+		' when there is no current row. In that case the returned object has no values set.
+		If Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF Then
 			objWebhookInfo.Codigo_whook = Me.Codigo_whook
 			objWebhookInfo.Nome_whook = Me.Nome_whook
 			objWebhookInfo.Url_whook = Me.Url_whook

@@ -1318,9 +1318,9 @@ Partial Public MustInherit Class _WorkFlow
 
         Dim objWorkFlowInfo = New WorkFlowInfo()
 
-        ' An empty recordset has both EOF and BOF set. Only then is the info returned blank. Any
-        ' other position copies the current row's fields.
-        If Not (Me.DefaultView.EOF And Me.DefaultView.BOF) Then
+        ' A recordset with no current row has EOF or BOF set. Only then is the info returned
+        ' blank. A current row has its fields copied.
+        If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
 
             objWorkFlowInfo.NumVcwf_Wkf = Me.NumVcwf_Wkf
             objWorkFlowInfo.NumWorkflow_wkf = Me.NumWorkflow_wkf

@@ -512,9 +512,9 @@ Public MustInherit Class _CategoriaMix
     ''' </summary>
     Public Function GetInfoData() As CategoriaMixInfo
         Dim objCategoriaMixInfo As New CategoriaMixInfo
-        ' This is skipped only when EOF and BOF are both true, which is an empty recordset. In
+        ' This is skipped when EOF or BOF is true, that is, when there is no current row. In
         ' that case the result is a new CategoriaMixInfo with nothing set.
-        If (Not Me.DefaultView.EOF) OrElse (Not Me.DefaultView.BOF) Then
+        If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objCategoriaMixInfo.Num_mix = Me.Num_mix
             If Me.IsColumnNull("Desc_mix") Then
                 Me.SetColumnNull("Desc_mix")

@@ -922,9 +922,8 @@ Public MustInherit Class _ContaTributo
 
         objContaTributoInfo = New ContaTributoInfo()
 
-        ' Because of OrElse, a cursor sitting on BOF or on EOF of a non-empty set still passes
-        ' this check.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Because of AndAlso, a cursor sitting on BOF or on EOF fails this check.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objContaTributoInfo.Tipo_ct = Me.Tipo_ct
             objContaTributoInfo.Num_ct = Me.Num_ct

@@ -652,10 +652,9 @@ Public MustInherit Class _insumossgq
        'getinfo
        Public Function GetInfoData() As insumossgqInfo
            Dim objinsumossgqInfo As New insumossgqInfo
-           ' The info is filled unless the cursor is at both EOF and BOF, which is the case for
-           ' an empty recordset. For an empty recordset a blank insumossgqInfo is returned, not
-           ' Nothing.
-           If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+           ' The info is filled only when the cursor is at neither EOF nor BOF, that is, on a
+           ' current row. Otherwise a blank insumossgqInfo is returned, not Nothing.
+           If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
                objinsumossgqInfo.CodInsumo_ins = Me.CodInsumo_ins()
                ' A null column leaves the matching info field at its default value. Only non-null
                ' columns are copied.

@@ -915,15 +915,15 @@ Public MustInherit Class _vendaShopping
     End Sub   
 	
 	''' <summary>
-	''' Copies the current row into a new info object. The condition is false only when BOF and EOF
-	''' are both true, which means an empty recordset. In that case the object comes back with every
+	''' Copies the current row into a new info object. The condition is false when BOF or EOF is
+	''' true, which means there is no current row. In that case the object comes back with every
 	''' field at its default.
 	''' </summary>
 	Public Function GetInfoData() As vendaShoppingInfo
     
         Dim objInfoData As vendaShoppingInfo = New vendaShoppingInfo()
         
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		
 			objInfoData.Empresa_vsh = Me.Empresa_vsh
 			objInfoData.Obra_vsh = Me.Obra_vsh
