@@ -1256,7 +1256,7 @@ Return Me._joinparameter.JoinConditions.Item(ColumnName)
 
 End If
 
-Dim condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+Dim condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 _joinparameter.AddJoinCondition(condition)
 
 Return condition

@@ -1021,7 +1021,7 @@ Public MustInherit Class _CotacaoGeral
 		If _joinparameter.JoinConditions.ContainsKey(whereColumnName) Then
 			retJoinCondition = _joinparameter.JoinConditions(whereColumnName)
 		Else
-			retJoinCondition = New JoinCondition(whereColumnName, ColumnParameter,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			retJoinCondition = New JoinCondition(whereColumnName, ColumnParameter,"", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(retJoinCondition)
 		End If
 		Return retJoinCondition

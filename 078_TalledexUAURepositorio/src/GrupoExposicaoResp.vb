@@ -955,7 +955,7 @@ Public class JoinClause
      	If (Me._joinparameter.JoinConditions.ContainsKey(whereColumn)) Then
         	joincondition = Me._joinparameter.JoinConditions(whereColumn)
         Else
-    		joincondition = New JoinCondition(whereColumn, ColumnParameter)
+    		joincondition = New JoinCondition(whereColumn, ColumnParameter, Nothing, Operand)
         	Me._joinparameter.AddJoinCondition(joincondition)
         End If
         Return joincondition

@@ -823,7 +823,7 @@ Public MustInherit Class _ManifestoEletronicoCondutores
             If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
                 jc = _joinparameter.JoinConditions.Item(FromColumnName)
             Else
-                jc = New JoinCondition(FromColumnName, ColumnParameter)
+                jc = New JoinCondition(FromColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -1386,7 +1386,7 @@ Public MustInherit Class _AcExeContPl
             If (Me._joinparameter.JoinConditions.ContainsKey(columnName)) Then
                 jcond = CType(Me._joinparameter.JoinConditions(columnName), JoinCondition)
             Else
-                jcond = New JoinCondition(columnName, ColumnParameter)
+                jcond = New JoinCondition(columnName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(jcond)
             End If
 

@@ -752,7 +752,7 @@ Public MustInherit Class _AcordoCorporativoInsumosUF
                 Return _joinparameter.JoinConditions.Item(JoinKey)
             Else
 
-                Dim NewJoinCondition As JoinCondition = New JoinCondition(JoinKey, ColumnParameter)
+                Dim NewJoinCondition As JoinCondition = New JoinCondition(JoinKey, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(NewJoinCondition)
                 Return NewJoinCondition
 

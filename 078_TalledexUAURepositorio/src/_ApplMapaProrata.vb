@@ -440,7 +440,7 @@ Partial Public MustInherit Class _ApplMapaProrata
             If _joinparameter.JoinConditions.ContainsKey(JoinedColumn) Then
                 JoinedParameter = _joinparameter.JoinConditions(JoinedColumn)
             Else
-                JoinedParameter = New JoinCondition(JoinedColumn, ColumnParameter)
+                JoinedParameter = New JoinCondition(JoinedColumn, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(JoinedParameter)
             End If
             Return JoinedParameter

@@ -1263,7 +1263,7 @@ Partial Public MustInherit Class _AprovEmissao
             If Me._joinparameter.JoinConditions.ContainsKey(strColumnNameForJoinDictionary) Then
                 jc = Me._joinparameter.JoinConditions(strColumnNameForJoinDictionary)	
             Else
-                jc = New JoinCondition(strColumnNameForJoinDictionary, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)	
+                jc = New JoinCondition(strColumnNameForJoinDictionary, ColumnParameter, "", Operand, False, Nothing, Nothing)	
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 					

@@ -270,7 +270,7 @@ Partial Public MustInherit Class _AprovEmpDepartamento
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Condition = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                Condition = new JoinCondition(ColumnName,ColumnParameter,"",WhereParameter.Operand.EQUAL,false,nothing,nothing)
+                Condition = new JoinCondition(ColumnName,ColumnParameter,"",Operand,false,nothing,nothing)
                 _joinparameter.AddJoinCondition(Condition)
             End If
 

@@ -1076,7 +1076,7 @@ Partial Public MustInherit Class _AprovacaoAcordoCorporativo
             If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
                 jc = _joinparameter.JoinConditions(FromColumnName)                
             Else            
-                jc = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

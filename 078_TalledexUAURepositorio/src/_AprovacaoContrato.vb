@@ -639,7 +639,7 @@ Public MustInherit Class _AprovacaoContrato
 				If Me._joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
 					where = Me._joinparameter.JoinConditions(_ColumnName)
 				Else
-					where = New JoinCondition(_ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					where = New JoinCondition(_ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(where)
 				End If
 			

@@ -1303,7 +1303,7 @@ Public MustInherit Class _AprovacaoDocTexto
             If (_joinparameter.JoinConditions.ContainsKey(FromFieldName)) Then
                 joinCondition = _joinparameter.JoinConditions.Item(FromFieldName)
             Else
-                joinCondition = New JoinCondition(FromFieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(FromFieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
             End If
 

@@ -867,7 +867,7 @@ Public MustInherit Class _AprovacaoFechamentoCompra
 
             Else
 
-                JC = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JC = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(JC)
 

@@ -818,7 +818,7 @@ Public MustInherit Class _AprovacaoMedicao
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then 
         joincondition = _joinparameter.JoinConditions.Item(columnName)
       Else  
-        joincondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+        joincondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
         _joinparameter.AddJoinCondition(joincondition)			
       End If
 

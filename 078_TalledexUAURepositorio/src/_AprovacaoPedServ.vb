@@ -1150,9 +1150,8 @@ Public MustInherit Class _AprovacaoPedServ
 				If _joinparameter.JoinConditions.ContainsKey(k) Then
 					Return _joinparameter.JoinConditions(k)
 				Else
-					' The condition is always built with Equal. The Operand argument is not passed
-					' on.
-					Dim join As JoinCondition = New JoinCondition(k, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, nothing)
+					' The condition is built with the given operand.
+					Dim join As JoinCondition = New JoinCondition(k, ColumnParameter, "", Operand, false, Nothing, nothing)
 					_joinparameter.AddJoinCondition(join)
 					Return join
 				End If

@@ -885,7 +885,7 @@ Public MustInherit Class _AprovacaoPlanejamento
 			If Me._joinparameter.JoinConditions.ContainsKey(ColParam) Then
 				Jcondition = Me._joinparameter.JoinConditions(ColParam)
 			Else
-				Jcondition = New JoinCondition(ColParam, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+				Jcondition = New JoinCondition(ColParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(Jcondition)
 			End If
 			Return Jcondition

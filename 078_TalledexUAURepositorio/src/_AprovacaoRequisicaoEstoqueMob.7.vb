@@ -71,7 +71,7 @@ Partial Public MustInherit Class _AprovacaoRequisicaoEstoqueMob
 				Return Me._joinparameter.JoinConditions(columnName)	
 			End If
 	
-			Dim join As New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim join As New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(join)
 
 			Return join

@@ -992,7 +992,7 @@ Public MustInherit Class _AprovacaoSimulacao
 				Return Me._joinparameter.JoinConditions(NameColumn)
 			End If
 
-			Dim condition as New JoinCondition(NameColumn,ColumnParameter)
+			Dim condition as New JoinCondition(NameColumn,ColumnParameter,Nothing,Operand)
 
 			Me._joinparameter.AddJoinCondition(condition)
 

@@ -1566,7 +1566,7 @@ Private _aggregateClause As AggregateClause = Nothing
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				joinCond = _joinparameter.JoinConditions(ColumnName)
 			Else
-				joinCond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCond)
 			End If
 

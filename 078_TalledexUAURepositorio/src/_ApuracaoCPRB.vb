@@ -2409,7 +2409,7 @@ Public MustInherit Class _ApuracaoCPRB
             If _joinparameter.JoinConditions.ContainsKey(Column) Then
                 condition = _joinparameter.JoinConditions(Column)
             Else
-                condition = New JoinCondition(Column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(Column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

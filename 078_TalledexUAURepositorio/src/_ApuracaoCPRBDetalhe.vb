@@ -819,7 +819,7 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = _joinparameter.JoinConditions(columnName)
             Else
-                condition = New JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

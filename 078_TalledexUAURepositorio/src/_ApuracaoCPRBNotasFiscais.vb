@@ -495,7 +495,7 @@ End If
 If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 Result = Me._joinparameter.JoinConditions.Item(ColumnName)			
 		Else
-Result = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+Result = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
  		Me._joinparameter.AddJoinCondition(Result)
 End If
  	

@@ -1678,7 +1678,7 @@ Partial Public MustInherit Class _ApuracaoDifAliqICMS
             If Me._joinparameter.JoinConditions.ContainsKey(col) Then
                 join = Me._joinparameter.JoinConditions(col)
             Else
-                join = New JoinCondition(col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(col, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

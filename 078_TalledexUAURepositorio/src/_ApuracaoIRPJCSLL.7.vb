@@ -546,7 +546,7 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
                 ' A new condition is created only on a cache miss. It is then registered with
                 ' the join parameter under its column key, so the lookup above finds it next
                 ' time.
-                where = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
 

@@ -1566,8 +1566,8 @@ Public MustInherit Class _ApuracaoIRPJCSLLControleFinanceiro
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 JCondition = _joinparameter.JoinConditions(ColumnName)
             Else
-                ' New conditions are always created with EQUAL.
-                JCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                ' New conditions are created with the given operand.
+                JCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JCondition)
             End If
 

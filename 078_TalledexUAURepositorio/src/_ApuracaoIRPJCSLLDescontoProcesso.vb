@@ -1177,7 +1177,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLDescontoProcesso
             If Me._joinparameter.JoinConditions.ContainsKey(parameterName) Then
                 condition = Me._joinparameter.JoinConditions(parameterName)
             Else
-                condition = New JoinCondition(parameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(parameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
             Return (condition)

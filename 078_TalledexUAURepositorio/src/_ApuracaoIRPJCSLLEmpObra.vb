@@ -1141,7 +1141,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLEmpObra
             If _joinparameter.JoinConditions.ContainsKey(CompleteColumnName) Then
                 Return _joinparameter.JoinConditions(CompleteColumnName)
             Else
-                Dim objJoinCond As New JoinCondition(CompleteColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim objJoinCond As New JoinCondition(CompleteColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objJoinCond)
                 Return objJoinCond
             End If

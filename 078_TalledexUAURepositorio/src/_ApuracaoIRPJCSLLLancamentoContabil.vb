@@ -1056,7 +1056,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLLancamentoContabil
 					If (Me._joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
 						join = Me._joinparameter.JoinConditions.Item(ColumnName)
 					Else
-						join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+						join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 						Me._joinparameter.AddJoinCondition(join)
 					End If
 

@@ -1486,7 +1486,7 @@ Public ReadOnly Property Joins() As JoinsProxy
             If _joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
                 jc = _joinparameter.JoinConditions(fromColumnName)
             Else
-                jc = New JoinCondition(fromColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -736,7 +736,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealPagamento
             End If
 
             If Not Me._joinparameter.JoinConditions.ContainsKey(parameterName) Then
-                objJoinCondition = new JoinCondition(parameterName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, false, nothing, nothing)
+                objJoinCondition = new JoinCondition(parameterName, ColumnParameter, String.Empty, Operand, false, nothing, nothing)
                 Me._joinparameter.AddJoinCondition(objJoinCondition)				
             Else
                 objJoinCondition = Me._joinparameter.JoinConditions(parameterName)

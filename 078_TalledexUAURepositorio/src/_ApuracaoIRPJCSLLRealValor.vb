@@ -1594,7 +1594,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealValor
             If _joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
                 jc = _joinparameter.JoinConditions(fromColumnName)
             Else
-                jc = New JoinCondition(fromColumnName, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                jc = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1594,7 +1594,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLTransfBco
             If _joinparameter.JoinConditions.ContainsKey(col) Then
                 c = _joinparameter.JoinConditions(col)
             Else
-                c = New JoinCondition(col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                c = New JoinCondition(col, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(c)
             End If
             Return c

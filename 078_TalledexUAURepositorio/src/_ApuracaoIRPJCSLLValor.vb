@@ -2028,7 +2028,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLValor
                 Else
                     ' Created with no table name, unlike the tear-off conditions, which carry
                     ' "ApuracaoIRPJCSLLValor".
-                    jcond = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                    jcond = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                     Me._joinparameter.AddJoinCondition(jcond)
                 End If
 

@@ -1038,7 +1038,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLVendas
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				JoinCondition = _joinparameter.JoinConditions(columnName)
 			Else
-				JoinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JoinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JoinCondition)
 			End If
 			Return JoinCondition

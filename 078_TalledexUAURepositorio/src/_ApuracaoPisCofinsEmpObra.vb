@@ -1149,7 +1149,7 @@ Public MustInherit Class _ApuracaoPisCofinsEmpObra
             If _joinparameter.JoinConditions.ContainsKey(column) Then
                 Return _joinparameter.JoinConditions.Item(column)
             Else
-                Dim joinCondition As UAU.DAL.JoinCondition = New UAU.DAL.JoinCondition(column, ColumnParameter, "", UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim joinCondition As UAU.DAL.JoinCondition = New UAU.DAL.JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
                 Return joinCondition
             End If

@@ -909,7 +909,7 @@ Public MustInherit Class _ApuracaoPisCofinsPagamento
 			if _joinparameter.JoinConditions.ContainsKey(column) then
 				jc = _joinparameter.JoinConditions(column)
 			Else
-				jc = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -1187,7 +1187,7 @@ Public Class JoinClause
 		If Me._joinparameter.JoinConditions.ContainsKey(strColumn) Then
 			condition = Me._joinparameter.JoinConditions.Item(strColumn)
 		Else
-			condition = New JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			condition = New JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(condition)
 		End If
 

@@ -573,7 +573,7 @@ Public MustInherit Class _ArquivoCategoria
             ' An existing condition under the same key is returned as it is, not replaced, so
             ' a repeated call is idempotent.
             If Not (_joinparameter.JoinConditions.ContainsKey(name)) Then
-                localparameter = New JoinCondition(name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                localparameter = New JoinCondition(name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(localparameter)
             Else
                 localparameter = _joinparameter.JoinConditions(name)

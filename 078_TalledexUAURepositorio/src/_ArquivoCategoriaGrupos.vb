@@ -332,7 +332,7 @@ Public MustInherit Class _ArquivoCategoriaGrupos
 				Return JoinCondition
 			End If
 			
-			JoinCondition = new JoinCondition(fromColumnString, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			JoinCondition = new JoinCondition(fromColumnString, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(JoinCondition)
 			
 			Return JoinCondition

@@ -916,7 +916,7 @@ Public MustInherit Class _ArquivoDDA
             If Me._joinparameter.JoinConditions.ContainsKey(Column) Then
                ParameterJoin = Me._joinparameter.JoinConditions(Column)
             Else
-               ParameterJoin = New JoinCondition( Column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               ParameterJoin = New JoinCondition( Column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                Me._joinparameter.AddJoinCondition(ParameterJoin)
             End If
 

@@ -1024,7 +1024,7 @@ Public MustInherit Class _ArquivoVinculadoConfig
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 condition = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

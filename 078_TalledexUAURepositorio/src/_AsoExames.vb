@@ -1217,7 +1217,7 @@ Public MustInherit Class _AsoExames
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jcondition = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                jcondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jcondition)
             End If
 

@@ -2188,7 +2188,7 @@ End Class
            If Me._joinparameter.JoinConditions.ContainsKey(IdCol) Then
                joinCond = Me._joinparameter.JoinConditions(IdCol)
            Else
-               joinCond = New JoinCondition(IdCol, ColumnParameter)
+               joinCond = New JoinCondition(IdCol, ColumnParameter, Nothing, Operand)
                Me._joinparameter.AddJoinCondition(joinCond)
            End If    
            Return joinCond

@@ -816,7 +816,7 @@ Public MustInherit Class _AtividadeEconomica
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				where = _joinparameter.JoinConditions.Item(columnName)
 			Else
-				where = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 			Return where

@@ -1042,7 +1042,7 @@ Public MustInherit Class _AtividadeReceitaBruta
             If _joinparameter.JoinConditions.ContainsKey(converttocolumn) Then
                 result = _joinparameter.JoinConditions(converttocolumn)
             Else
-                result = New JoinCondition(converttocolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(converttocolumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(result)
             End If
             Return result

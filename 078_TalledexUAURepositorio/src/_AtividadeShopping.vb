@@ -836,7 +836,7 @@ Me._entity.Query.FlushAggregateParameters()
         Else
             Dim ConditionParameter As JoinCondition 
 
-            ConditionParameter = New JoinCondition(strName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            ConditionParameter = New JoinCondition(strName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             me._joinparameter.AddJoinCondition(ConditionParameter)
 Return ConditionParameter
         End If

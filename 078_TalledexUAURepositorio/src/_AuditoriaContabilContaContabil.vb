@@ -911,7 +911,7 @@ Public MustInherit Class _AuditoriaContabilContaContabil
 			if _joinparameter.JoinConditions.ContainsKey(ColumnName )
 				crit = _joinparameter.JoinConditions(ColumnName )
 			Else
-				crit = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				crit = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(crit)
 			End If
 			

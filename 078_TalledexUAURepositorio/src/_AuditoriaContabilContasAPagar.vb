@@ -2088,7 +2088,7 @@ Public MustInherit Class _AuditoriaContabilContasAPagar
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				Return  Me._joinparameter.JoinConditions.Item(columnName)
 			Else
-				Dim condition As New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim condition As New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 				Return condition
 			End If

@@ -932,7 +932,7 @@ Public MustInherit Class _AuditoriaContabilEmpresa
 			If _joinparameter.JoinConditions.ContainsKey(ColString) Then
 				join = _joinParameter.JoinConditions(ColString)
 			Else
-				join = New JoinCondition(ColString, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(ColString, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join) 
 			End If
 

@@ -964,7 +964,7 @@ Public MustInherit Class _AuditoriaContabilObra
 				If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 					jc = _joinparameter.JoinConditions(columnName)
 				Else	
-					jc = New JoinCondition(columnName, ColumnParameter , "", WhereParameter.Operand.Equal, false, nothing, nothing)
+					jc = New JoinCondition(columnName, ColumnParameter , "", Operand, false, nothing, nothing)
 					_joinparameter.AddJoinCondition(jc)
 				End If
 

@@ -1133,7 +1133,7 @@ Public MustInherit Class _AvalFornecedor
             If (Me._joinparameter.JoinConditions.ContainsKey(JoinAS)) Then
                 where = Me._joinparameter.JoinConditions(JoinAS)
             Else
-                where = New JoinCondition(JoinAS, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(JoinAS, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
             Return where

@@ -1077,7 +1077,7 @@ End Class
                 where = Me._joinparameter.JoinConditions(campo)
 
             Else
-                where = New Talledex.UAU.DAL.JoinCondition(campo, ColumnParameter,"",WhereParameter.Operand.EQUAL,False,Nothing,Nothing)
+                where = New Talledex.UAU.DAL.JoinCondition(campo, ColumnParameter,"",Operand,False,Nothing,Nothing)
                 Me._joinparameter.AddJoinCondition(where)
 
             End If

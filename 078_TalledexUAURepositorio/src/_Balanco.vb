@@ -1054,7 +1054,7 @@ Public MustInherit Class _Balanco
 
             Else
 
-                jCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jCondition)
 
             End If

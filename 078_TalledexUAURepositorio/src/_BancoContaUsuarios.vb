@@ -716,7 +716,7 @@ Public MustInherit Class _BancoContaUsuarios
 			If Me._joinparameter.JoinConditions.ContainsKey(keyColumn) Then
 				result = Me._joinparameter.JoinConditions(keyColumn)
 			Else
-				result = New JoinCondition(keyColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				result = New JoinCondition(keyColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(result)
 			End If
 	

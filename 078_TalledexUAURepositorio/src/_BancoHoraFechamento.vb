@@ -818,7 +818,7 @@ End Class
 
             Else	
 
-                Dim jcond As JoinCondition = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                Dim jcond As JoinCondition = new JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(jcond)
 

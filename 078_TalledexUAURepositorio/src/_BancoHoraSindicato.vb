@@ -1292,7 +1292,7 @@ Public MustInherit Class _BancoHoraSindicato
             If _joinparameter.JoinConditions.ContainsKey(RefKey) Then
                 jc = _joinparameter.JoinConditions(RefKey)
             Else
-                jc = New DAL.JoinCondition(RefKey, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New DAL.JoinCondition(RefKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -1939,7 +1939,7 @@ Public MustInherit Class _BancoHoras
             Else
                 ' Created without a table name, whereas the TearOff conditions carry
                 ' "BancoHoras".
-                j = New JoinCondition(strParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(strParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(j)
             End If
 

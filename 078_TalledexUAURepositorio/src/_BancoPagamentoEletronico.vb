@@ -1159,7 +1159,7 @@ Public MustInherit Class _BancoPagamentoEletronico
             If _joinparameter.JoinConditions.ContainsKey(TableColumn) Then
                 JoinC = _joinparameter.JoinConditions(TableColumn)
             Else
-                JoinC = New JoinCondition(TableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinC = New JoinCondition(TableColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinC)
             End If
 

@@ -437,7 +437,7 @@ Public MustInherit Class _Bancos
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				jCondition = _joinparameter.JoinConditions(ColumnName)
 			Else
-				jCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jCondition)
 			End If
 

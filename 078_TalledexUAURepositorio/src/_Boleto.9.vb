@@ -38,7 +38,7 @@ Partial Public MustInherit Class _Boleto
             Else
                 ' New conditions from this method pass Nothing as the last constructor argument,
                 ' while the tear-off properties pass "Boleto".
-                retVal = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                retVal = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' Registering under the same key used in the lookup above means the next call for
                 ' this column finds this object instead of adding a second one.
                 _joinparameter.AddJoinCondition(retVal)

@@ -126,7 +126,7 @@ Partial Public MustInherit Class _BoletoConfirmado
             Else
                 ' Conditions created here pass Nothing as the last argument, while the
                 ' tear-off passes "BoletoConfirmado".
-                Result = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Result = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(Result)
             End If
             Return Result

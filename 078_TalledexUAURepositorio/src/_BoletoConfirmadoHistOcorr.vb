@@ -1220,7 +1220,7 @@ Public MustInherit Class _BoletoConfirmadoHistOcorr
 		    Else
 		        ' A new condition is created only when the key is not already present. An existing
 		        ' one is returned unchanged.
-		        joinCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+		        joinCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		        Me._joinparameter.AddJoinCondition(joinCondition)
 		    End If
 		    Return joinCondition

@@ -1765,7 +1765,7 @@ Public MustInherit Class _BoletoConfirmadoSplit
             If _joinparameter.JoinConditions.ContainsKey(EquivalentColumnName) Then
                 join_condition = _joinparameter.JoinConditions(EquivalentColumnName)
             Else
-                join_condition = New JoinCondition(EquivalentColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join_condition = New JoinCondition(EquivalentColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join_condition)
             End If
 

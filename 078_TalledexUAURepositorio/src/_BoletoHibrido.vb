@@ -1623,7 +1623,7 @@ Partial Public MustInherit Class _BoletoHibrido
                 jc = _joinparameter.JoinConditions(joinColumn)
             Else
                 ' A new condition is created and stored only when the key is absent.
-                jc = New Talledex.UAU.DAL.JoinCondition(joinColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New Talledex.UAU.DAL.JoinCondition(joinColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -460,7 +460,7 @@ Public MustInherit Class _BoletoMensagemDetalhe
             If Me._joinparameter.JoinConditions.ContainsKey(strChave) Then _
                 _joinCondition = Me._joinparameter.JoinConditions.Item(strChave) _
             Else _
-                _joinCondition = New JoinCondition(strChave, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing) : Me._joinparameter.AddJoinCondition(_joinCondition)
+                _joinCondition = New JoinCondition(strChave, ColumnParameter, "", Operand, False, Nothing, Nothing) : Me._joinparameter.AddJoinCondition(_joinCondition)
 
             Return _joinCondition
 

@@ -803,7 +803,7 @@ Public MustInherit Class _BoletoOffHistorico
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 Return Me._joinparameter.JoinConditions(key)
             Else
-                Dim cond As JoinCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim cond As JoinCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(cond)
                 Return cond
             End If

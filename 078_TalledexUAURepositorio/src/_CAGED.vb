@@ -1044,7 +1044,7 @@ Public MustInherit Class _CAGED
             If (Me._joinparameter.JoinConditions.ContainsKey(ColumnTableName)) Then
                 jc = Me._joinparameter.JoinConditions(ColumnTableName)
             Else
-                jc = New JoinCondition(ColumnTableName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(ColumnTableName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc

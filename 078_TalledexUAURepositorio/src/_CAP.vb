@@ -482,7 +482,7 @@ Public MustInherit Class _CAP
             If _joinparameter.JoinConditions.ContainsKey(parameterSelect) Then
                 condition = CType(_joinparameter.JoinConditions(parameterSelect), JoinCondition)
             Else
-                condition = New JoinCondition(parameterSelect, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(parameterSelect, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If 
             

@@ -529,7 +529,7 @@ Partial Public MustInherit Class _CAT
                 _parameter = Me._joinparameter.JoinConditions(_key)
             Else
                 ' Unlike the TearOff conditions, this one is given no table name.
-                _parameter = New JoinCondition(_key, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                _parameter = New JoinCondition(_key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_parameter)
             End If
             Return _parameter

@@ -837,7 +837,7 @@ Public Class JoinClause
 		If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			where =  Me._joinparameter.JoinConditions(ColumnName)
 		Else
-			where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)	
+			where = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)	
 			Me._joinparameter.AddJoinCondition(where)			
 		End If
 		

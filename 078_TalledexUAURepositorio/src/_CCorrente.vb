@@ -1160,7 +1160,7 @@ End Function
 			If Me._joinparameter.JoinConditions.ContainsKey( fullJoinKey ) Then
 				jParam = Me._joinparameter.JoinConditions(fullJoinKey)
 			Else
-                   jParam = New JoinCondition(fullJoinKey, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   jParam = New JoinCondition(fullJoinKey, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
                    Me._joinparameter.AddJoinCondition(jParam)
                End If
 

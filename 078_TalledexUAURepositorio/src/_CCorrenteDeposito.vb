@@ -432,9 +432,9 @@ Public MustInherit Class _CCorrenteDeposito
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 jc = _joinparameter.JoinConditions(key)
             Else
-                ' The new condition always uses Equal and has no table name. The per-column
+                ' The new condition uses the given operand and has no table name. The per-column
                 ' properties of TearOffJoinParameter pass "CCorrenteDeposito" instead.
-                jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

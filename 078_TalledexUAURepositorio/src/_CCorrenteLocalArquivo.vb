@@ -932,7 +932,7 @@ Public MustInherit Class _CCorrenteLocalArquivo
 					Join = Me._joinparameter.JoinConditions(ColumnName)
 					
 				Else
-					Join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					Join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					
 					Me._joinparameter.AddJoinCondition(Join)
 				End If

@@ -1445,7 +1445,7 @@ Public MustInherit Class _CadastroEmpreendimento
             If _joinparameter.JoinConditions.ContainsKey(columnNameFrom) Then
                 ji = _joinparameter.JoinConditions(columnNameFrom)
             Else
-                ji = New JoinCondition(columnNameFrom, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                ji = New JoinCondition(columnNameFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(ji)
             End If
             Return ji

@@ -863,7 +863,7 @@ Public MustInherit Class _CadastroMedico
             End If
 
             If Not Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
-                Dim j As JoinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim j As JoinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(j)
             
                 Return j

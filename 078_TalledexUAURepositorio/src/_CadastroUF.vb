@@ -1216,7 +1216,7 @@ Public MustInherit Class _CadastroUF
             If _joinparameter.JoinConditions.ContainsKey(tmpParamName) Then
                 jc = _joinparameter.JoinConditions(tmpParamName)
             Else
-                jc = New JoinCondition(tmpParamName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(tmpParamName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -3235,7 +3235,7 @@ Public MustInherit Class _CaixaObra
 			If  _joinparameter.JoinConditions.ContainsKey(filterColumn) Then
 				cond = _joinparameter.JoinConditions(filterColumn)
 			Else	
-				cond = New JoinCondition(filterColumn, ColumnParameter, "",  WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				cond = New JoinCondition(filterColumn, ColumnParameter, "",  Operand, false, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(cond)
 			End If
 

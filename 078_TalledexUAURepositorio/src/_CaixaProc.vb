@@ -935,7 +935,7 @@ Public MustInherit Class _CaixaProc
 
 				joinCondition = _joinparameter.JoinConditions(keyName)
 			Else
-				joinCondition = New JoinCondition(keyName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(keyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 				

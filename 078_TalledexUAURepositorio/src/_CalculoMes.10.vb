@@ -59,7 +59,7 @@ Partial Public MustInherit Class _CalculoMes
         End Sub
 
         ''' <summary>
-        ''' This adds an equality condition for the column named by ColumnParameter, or returns
+        ''' This adds a join condition for the column named by ColumnParameter, or returns
         ''' the one already stored for that column text. The collection is keyed by that text,
         ''' so each distinct column text holds at most one condition.
         ''' </summary>
@@ -93,7 +93,7 @@ Partial Public MustInherit Class _CalculoMes
                 ' The last argument is Nothing here, while the tear-off properties pass
                 ' "CalculoMes". For a bare column name, whichever path creates the entry first
                 ' decides which of the two the shared condition carries.
-                JoinCond = New Talledex.UAU.DAL.JoinCondition(JoinForeignColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                JoinCond = New Talledex.UAU.DAL.JoinCondition(JoinForeignColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(JoinCond)
 

@@ -899,7 +899,7 @@ Public MustInherit Class _CalculoReajuste
 
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) = False Then
 
-                Dim ColumnJoin As New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim ColumnJoin As New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(ColumnJoin)
 

@@ -637,7 +637,7 @@ Partial Public MustInherit Class _CampanhaDesconto
 			If _joinparameter.JoinConditions.ContainsKey(_joinColumn) Then
 				_joincondition = _joinparameter.JoinConditions(_joinColumn)
 			Else
-				_joincondition = New JoinCondition(_joinColumn, ColumnParameter)
+				_joincondition = New JoinCondition(_joinColumn, ColumnParameter, Nothing, Operand)
 				' Registered with the join parameter so later calls with the same key find it
 				' in JoinConditions instead of adding a duplicate.
 				_joinparameter.AddJoinCondition(_joincondition)

@@ -61,7 +61,7 @@ Partial Public MustInherit Class _CampanhaDescontoAliquotas
             If _joinparameter.JoinConditions.ContainsKey(strKey) Then
                 jc = _joinparameter.JoinConditions(strKey)
             Else
-                jc = New JoinCondition(strKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(strKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             return jc

@@ -861,7 +861,7 @@ Public MustInherit Class _CampanhaDescontoCategoriasDeProduto
 			If _joinparameter.JoinConditions.ContainsKey(JoinedTableColumnName) Then
 				Condition = DirectCast(_joinparameter.JoinConditions(JoinedTableColumnName), JoinCondition)
 			Else
-				Condition = New JoinCondition(JoinedTableColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Condition = New JoinCondition(JoinedTableColumnName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(Condition)
 			End If
 

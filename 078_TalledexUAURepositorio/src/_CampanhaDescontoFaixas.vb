@@ -855,7 +855,7 @@ Private fields As New MyFields()
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 objJoinCondtion = _joinparameter.JoinConditions(columnName)
             Else
-                objJoinCondtion = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objJoinCondtion = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objJoinCondtion)
             End If
             

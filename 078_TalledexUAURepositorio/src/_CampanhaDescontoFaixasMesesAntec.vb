@@ -1076,7 +1076,7 @@ Public MustInherit Class _CampanhaDescontoFaixasMesesAntec
             If Me._joinparameter.JoinConditions.ContainsKey(FromTable) Then
                 JoinCondition = Me._joinparameter.JoinConditions(FromTable)
             Else
-                JoinCondition = New JoinCondition(FromTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition = New JoinCondition(FromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCondition)
             End If
 

@@ -531,7 +531,7 @@ Public MustInherit Class _CampanhaDescontoFaixasUsuarios
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 jc = _joinparameter.JoinConditions.Item(key)
             Else
-                jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -813,7 +813,7 @@ Public MustInherit Class _CampanhaDescontoObra
 				If Me._joinparameter.JoinConditions.ContainsKey(fromCol) Then
 					cond = Me._joinparameter.JoinConditions(fromCol)
 				Else
-					cond = New JoinCondition(fromCol, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					cond = New JoinCondition(fromCol, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(cond)
 				End If
 				Return cond

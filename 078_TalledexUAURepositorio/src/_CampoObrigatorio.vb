@@ -1121,7 +1121,7 @@ Public MustInherit Class _CampoObrigatorio
 				If ( Me._joinparameter.JoinConditions.ContainsKey(columnName) ) Then
 					prop = Me._joinparameter.JoinConditions.Item(columnName)
 				Else
-					prop = new Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, String.Empty, Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					prop = new Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(prop)
 				End If
 			

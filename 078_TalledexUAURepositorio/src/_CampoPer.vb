@@ -1046,7 +1046,7 @@ Public MustInherit Class _CampoPer
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 where = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                where = New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
 

@@ -788,7 +788,7 @@ Public MustInherit Class _CanalComunicacao
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnNameJoin)
                 JoinCondition = Me._joinparameter.JoinConditions(ColumnNameJoin)
             Else
-                JoinCondition = new JoinCondition(ColumnNameJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition = new JoinCondition(ColumnNameJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCondition)
             End If     
             

@@ -1530,7 +1530,7 @@ MustInherit Public Class _CapRHBancoHoras
 			If (Me._joinparameter.JoinConditions.ContainsKey(columnNameStr)) Then
 				condition = CType(Me._joinparameter.JoinConditions(columnNameStr),JoinCondition)		
 			Else
-				condition = New JoinCondition(columnNameStr, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)		
+				condition = New JoinCondition(columnNameStr, ColumnParameter, "", Operand, false, Nothing, Nothing)		
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 			

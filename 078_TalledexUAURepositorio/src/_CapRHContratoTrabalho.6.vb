@@ -393,8 +393,8 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
 					join = _joinparameter.JoinConditions.Item(currentParameter)
 				Else
 					' Unlike the tear-off properties, the table-name argument is Nothing here, and
-					' the operand is always Equal.
-					join = New JoinCondition(currentParameter, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					' the operand is the one passed in.
+					join = New JoinCondition(currentParameter, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(join)
 				End If
 

@@ -1231,7 +1231,7 @@ Public MustInherit Class _CapRhAlocacao
 			If Me._joinparameter.JoinConditions.ContainsKey(Id) Then
 				where = Me._joinparameter.JoinConditions.Item(Id)
 			Else
-				where = New JoinCondition(Id, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(Id, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 			

@@ -1289,7 +1289,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
             If Me._joinparameter.JoinConditions.ContainsKey(fromwhom) Then
                 join = Me._joinparameter.JoinConditions(fromwhom)
             Else
-                join = New JoinCondition(fromwhom, ColumnParameter, "", WhereParameter.Operand.None, False, Nothing, Nothing)
+                join = New JoinCondition(fromwhom, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

@@ -857,7 +857,7 @@ Public MustInherit Class _CapRhEmpresa
 			If Me._joinparameter.JoinConditions.ContainsKey(FromColumn) Then
 				Return Me._joinparameter.JoinConditions(FromColumn)
 			Else
-				Dim jc As JoinCondition = New JoinCondition(FromColumn, ColumnParameter)
+				Dim jc As JoinCondition = New JoinCondition(FromColumn, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(jc)
 				Return jc
 			End If

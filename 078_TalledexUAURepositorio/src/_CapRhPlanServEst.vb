@@ -1452,7 +1452,7 @@ Public MustInherit Class _CapRhPlanServEst
             If _joinparameter.JoinConditions.ContainsKey(joinColumnName) Then
                 condition = _joinparameter.JoinConditions(joinColumnName)
             Else
-                condition  = New JoinCondition(joinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing) 
+                condition  = New JoinCondition(joinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing) 
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -688,7 +688,7 @@ Public MustInherit Class _CapacitacaoEnvolvida
             If (Me._joinparameter.JoinConditions.ContainsKey(condExpression)) Then
                 joincondition = Me._joinparameter.JoinConditions(condExpression)
             Else
-                joincondition = New JoinCondition(condExpression, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New JoinCondition(condExpression, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
             Return joincondition

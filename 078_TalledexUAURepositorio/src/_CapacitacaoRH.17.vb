@@ -386,7 +386,7 @@ Partial Public MustInherit Class _CapacitacaoRH
 			Else
                 ' The new condition is registered in the JoinParameter right away, so it takes
                 ' part in the join even if the caller never uses the returned object.
-                joinLeft = New JoinCondition(_FromJoinClause, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinLeft = New JoinCondition(_FromJoinClause, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinLeft)
 			End If
 

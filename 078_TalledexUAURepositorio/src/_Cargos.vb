@@ -842,7 +842,7 @@ Public MustInherit Class _Cargos
 			If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 				jCondition = Me._joinparameter.JoinConditions(key)
 			Else
-				jCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jCondition)
 			End If
 

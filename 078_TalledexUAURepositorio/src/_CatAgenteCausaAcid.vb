@@ -306,7 +306,7 @@ Public Class JoinClause
 		If _joinparameter.JoinConditions.ContainsKey( key) Then
 			join = _joinparameter.JoinConditions(key)
 		Else
-            join = new JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+            join = new JoinCondition(key, ColumnParameter, "", Operand, false, Nothing, Nothing)
             _joinparameter.AddJoinCondition(join)
 		End If
 		

@@ -1153,8 +1153,8 @@ Public Class TearOffAggregateParameter
 
 			Else
 				
-				' The condition is created with the EQUAL operand.
-				condition = new JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+				' The condition is created with the given operand.
+				condition = new JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		        Me._joinparameter.AddJoinCondition(condition)
 		           	
 		    End If

@@ -821,7 +821,7 @@ Public MustInherit Class _CatTrabalho
 			If Me._joinparameter.JoinConditions.ContainsKey( Campos) Then
 				Retorno = Me._joinparameter.JoinConditions.Item(Campos)
 			Else
-				Retorno = New JoinCondition( Campos, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Retorno = New JoinCondition( Campos, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				
 				Me._joinparameter.AddJoinCondition(Retorno)
 			End If 

@@ -824,7 +824,7 @@ End Function
 			If (_joinparameter.JoinConditions.ContainsKey(keyDictionary)) Then
 				joinCondition = _joinparameter.JoinConditions(keyDictionary)
 			Else
-				joinCondition = New JoinCondition(keyDictionary, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(keyDictionary, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 		

@@ -696,7 +696,7 @@ Public MustInherit Class _CatViabTipo
             If Me._joinparameter.JoinConditions.ContainsKey(JoinConditionKey) Then
                 Join = Me._joinparameter.JoinConditions(JoinConditionKey)
             Else
-                Join = New JoinCondition(JoinConditionKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Join = New JoinCondition(JoinConditionKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(Join)
             End If
 

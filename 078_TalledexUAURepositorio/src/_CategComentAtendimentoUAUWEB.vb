@@ -565,7 +565,7 @@ Public MustInherit Class _CategComentAtendimentoUAUWEB
 				If _joinparameter.JoinConditions.ContainsKey(ColumnName) then
 					newJoinCondition  = _joinparameter.JoinConditions.Item(ColumnName)
 				Else
-					newJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					newJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(newJoinCondition)
 				End If
 

@@ -912,7 +912,7 @@ Public MustInherit Class _CategComentTipoAtendimento
         End Sub
 
         ''' <summary>
-        ''' The optional Operand argument does not reach the JoinCondition created below.
+        ''' The optional Operand argument is passed to the JoinCondition created below.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As _CategComentTipoAtendimento.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim jc As JoinCondition
@@ -932,7 +932,7 @@ Public MustInherit Class _CategComentTipoAtendimento
             If (_joinparameter.JoinConditions.ContainsKey(MasterColumnName)) Then
                 jc = _joinparameter.JoinConditions(MasterColumnName)
             Else
-                jc = New JoinCondition(MasterColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(MasterColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

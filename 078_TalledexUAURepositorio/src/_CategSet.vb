@@ -2286,7 +2286,7 @@ Public class TearOffWhereParameter
             If _joinparameter.JoinConditions.ContainsKey(colname) then
                 jc = _joinparameter.JoinConditions(colname)
             Else
-                jc = New JoinCondition(colname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(colname, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

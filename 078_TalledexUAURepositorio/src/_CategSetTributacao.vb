@@ -1410,7 +1410,7 @@ Public MustInherit Class _CategSetTributacao
 			If Me._joinparameter.JoinConditions.ContainsKey(parameterName) Then
 				jc = Me._joinparameter.JoinConditions(parameterName)
 			Else
-				jc = new JoinCondition(parameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = new JoinCondition(parameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 

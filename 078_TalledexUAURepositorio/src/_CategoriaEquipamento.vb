@@ -929,7 +929,7 @@ Public Class Parameters
 			If Me._joinparameter.JoinConditions.ContainsKey(strFromColumn) Then
 				joinCondition =  Me._joinparameter.JoinConditions(strFromColumn)
 			Else	
-				joinCondition = New JoinCondition(strFromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(strFromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCondition)
 			End If
 

@@ -886,7 +886,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
             If _joinparameter.JoinConditions.ContainsKey(colParameter) Then
                 joincondition = _joinparameter.JoinConditions(colParameter)
             Else
-                joincondition = New Talledex.UAU.DAL.JoinCondition(colParameter, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New Talledex.UAU.DAL.JoinCondition(colParameter, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joincondition)
             End If
 

@@ -1099,7 +1099,7 @@ Public Class ColumnNames
                 ' A new condition is keyed by the column text built above. When FromJoinClause is
                 ' Nothing that key is the bare column name, the same key the TearOffJoinParameter
                 ' properties use, so both routes share one condition.
-                join = New JoinCondition(col, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(col, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
 
             End If

@@ -892,7 +892,7 @@ Public MustInherit Class _CategoriasDeComposicao
 			If _joinparameter.JoinConditions.ContainsKey(conditionColumn) Then
 				condition = _joinparameter.JoinConditions(conditionColumn)
 			Else
-				condition = New JoinCondition(conditionColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(conditionColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 			Return condition

@@ -974,7 +974,7 @@ Public MustInherit Class _CategoriasDeInsumo
 			if _joinparameter.JoinConditions.ContainsKey(FromJoinedFieldName) then
 				condicao = _joinparameter.JoinConditions(FromJoinedFieldName)
 			Else
-				condicao = New JoinCondition(FromJoinedFieldName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condicao = New JoinCondition(FromJoinedFieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condicao)
 			End if           
 			Return condicao

@@ -650,7 +650,7 @@ Public MustInherit Class _CategoriasDeMovFin
             If _joinparameter.JoinConditions.ContainsKey(column_name) Then
                 item = _joinparameter.JoinConditions(column_name)
             Else
-                item = New JoinCondition(column_name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                item = New JoinCondition(column_name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(item)
             End If
 

@@ -740,7 +740,7 @@ Public MustInherit Class _CategoriasDeProduto
 			If Me._joinparameter.JoinConditions.ContainsKey( NomeColuna ) Then
 				prop = me._joinparameter.JoinConditions.Item(NomeColuna) 
 			Else
-				prop = new JoinCondition(NomeColuna, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				prop = new JoinCondition(NomeColuna, ColumnParameter, "", operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(prop)
 			End If
 

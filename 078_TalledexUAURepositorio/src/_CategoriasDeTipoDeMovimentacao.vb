@@ -1008,7 +1008,7 @@ Public MustInherit Class _CategoriasDeTipoDeMovimentacao
 			If Me._joinparameter.JoinConditions.ContainsKey(wColumnName) Then
 				where = Me._joinparameter.JoinConditions(wColumnName) 
 			Else
-				where = New JoinCondition(wColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(wColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 

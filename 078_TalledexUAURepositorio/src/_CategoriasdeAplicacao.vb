@@ -665,7 +665,7 @@ Public MustInherit Class _CategoriasdeAplicacao
 			If Me._joinparameter.JoinConditions.ContainsKey(myColumn) Then
 				Return Me._joinparameter.JoinConditions(myColumn)
 			Else
-				Dim join As JoinCondition = New JoinCondition(myColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim join As JoinCondition = New JoinCondition(myColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(join)
 				Return join
 			End If

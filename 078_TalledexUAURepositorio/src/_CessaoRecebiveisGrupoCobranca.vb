@@ -870,7 +870,7 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobranca
             End If
 
             If Not _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
-                CurrJC = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                CurrJC = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(CurrJC)
             Else
                 CurrJC = _joinparameter.JoinConditions(FromColumnName)

@@ -1688,7 +1688,7 @@ Partial Public Class _CessaoRecebiveisGrupoCobrancaObra
                 JoinCondiction = Me._joinparameter.JoinConditions(stringkey)
             Else
                 REM Só constroi se já não tiver.
-                JoinCondiction = New JoinCondition(stringkey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondiction = New JoinCondition(stringkey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(JoinCondiction)
             End If

@@ -932,7 +932,7 @@ Public MustInherit Class _CidadeDePara
             If _joinparameter.JoinConditions.ContainsKey(fromAlias) Then
                 jp = _joinparameter.JoinConditions(fromAlias)
             Else
-                jp = New JoinCondition(fromAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jp = New JoinCondition(fromAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jp)
             End If
 

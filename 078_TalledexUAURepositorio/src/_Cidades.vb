@@ -1339,7 +1339,7 @@ End Function
                 If Me._joinparameter.JoinConditions.ContainsKey(group) Then
                     join = Me._joinparameter.JoinConditions(group)
                 Else
-                    join = New JoinCondition(group, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                    join = New JoinCondition(group, ColumnParameter, "", Operand, False, Nothing, Nothing)
                     Me._joinparameter.AddJoinCondition(join)
                 End If
                 Return join

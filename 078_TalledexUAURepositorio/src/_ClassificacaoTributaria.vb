@@ -1328,7 +1328,7 @@ Public MustInherit Class _ClassificacaoTributaria
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 jw = Me._joinparameter.JoinConditions(key)
             Else
-                jw = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jw = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jw)
             End If
 

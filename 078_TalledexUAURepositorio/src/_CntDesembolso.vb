@@ -1033,7 +1033,7 @@ Public MustInherit Class _CntDesembolso
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				ja = Me._joinparameter.JoinConditions(ColumnName)
 			Else
-				ja = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				ja = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(ja)
 			End If
 			Return ja

@@ -1271,7 +1271,7 @@ Public MustInherit Class _CobrancaCarteira
 			If _joinparameter.JoinConditions.ContainsKey(strColumn) Then
 				condition = _joinparameter.JoinConditions(strColumn)
 			Else
-				condition = New JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

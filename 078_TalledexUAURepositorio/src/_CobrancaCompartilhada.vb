@@ -1453,7 +1453,7 @@ Public MustInherit Class _CobrancaCompartilhada
             If (_joinparameter.JoinConditions.ContainsKey(FromColumn)) Then
                 jc = _joinparameter.JoinConditions.Item(FromColumn)
             Else
-                jc = New JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1056,7 +1056,7 @@ Public MustInherit Class _CobrancaPadraoOcorrenciasMotivo
 				If Me._joinparameter.JoinConditions.ContainsKey(ToColumn) Then
 					join = Me._joinparameter.JoinConditions(ToColumn)
 				Else
-					join = New JoinCondition(ToColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					join = New JoinCondition(ToColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(join)
 				End If
 

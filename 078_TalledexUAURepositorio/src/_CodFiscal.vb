@@ -1285,7 +1285,7 @@ Public MustInherit Class _CodFiscal
 
             Else
 
-                condition = new JoinCondition(Parameter, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = new JoinCondition(Parameter, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
 
             End If

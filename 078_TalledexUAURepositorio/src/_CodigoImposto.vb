@@ -2643,7 +2643,7 @@ Public MustInherit Class _CodigoImposto
 			If Me._joinparameter.JoinConditions.ContainsKey(columnKey) Then
 				condition = Me._joinparameter.JoinConditions(columnKey)
 			Else
-				condition = New Talledex.UAU.DAL.JoinCondition(columnKey, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New Talledex.UAU.DAL.JoinCondition(columnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 			Return condition

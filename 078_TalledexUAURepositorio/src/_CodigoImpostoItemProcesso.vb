@@ -812,7 +812,7 @@ Public MustInherit Class _CodigoImpostoItemProcesso
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 _join = Me._joinparameter.JoinConditions(key)
             Else
-                _join = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_join)
             End If
 

@@ -152,7 +152,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
                 Return Me._joinparameter.JoinConditions(JoinedColumn)
             Else
 
-                Dim cond As JoinCondition = New JoinCondition(JoinedColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim cond As JoinCondition = New JoinCondition(JoinedColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(cond)
                 Return cond
 

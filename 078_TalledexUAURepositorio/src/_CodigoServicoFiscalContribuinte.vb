@@ -1021,7 +1021,7 @@ Public MustInherit Class _CodigoServicoFiscalContribuinte
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				joinCondition = Me._joinparameter.JoinConditions(columnName)
 			Else
-				joinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCondition)
 			End If
 			Return joinCondition

@@ -2747,8 +2747,8 @@ Public MustInherit Class _CodigoServicoFiscalPessoa
             If _joinparameter.JoinConditions.ContainsKey(esc) Then
                 jc = _joinparameter.JoinConditions(esc)
             Else
-                ' A new condition starts with Operand.Equal and an empty third argument.
-                jc = New JoinCondition(esc, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A new condition starts with the given operand and an empty third argument.
+                jc = New JoinCondition(esc, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

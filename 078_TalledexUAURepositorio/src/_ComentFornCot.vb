@@ -2545,8 +2545,8 @@ Public MustInherit Class _ComentFornCot
             If Me._joinparameter.JoinConditions.ContainsKey(JoinFullColumnName) Then
                 jc = Me._joinparameter.JoinConditions(JoinFullColumnName)
             Else
-                ' A newly created condition is built with Equal.
-                jc = New Talledex.UAU.DAL.JoinCondition(JoinFullColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A newly created condition is built with the given operand.
+                jc = New Talledex.UAU.DAL.JoinCondition(JoinFullColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -1491,7 +1491,7 @@ Public Sub Item(ByVal Index As Integer)
 		If Me._joinparameter.JoinConditions.ContainsKey(_columnName) then	
 			_join = Me._joinparameter.JoinConditions(_columnName)
 		Else
-			_join = New JoinCondition(_columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			_join = New JoinCondition(_columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(_join)
 		End if
 

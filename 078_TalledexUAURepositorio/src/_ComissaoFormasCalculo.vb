@@ -1047,7 +1047,7 @@ Private _joins As JoinsProxy = Nothing
             If (_joinparameter.JoinConditions.ContainsKey(columnName)) Then
                 para = _joinparameter.JoinConditions(columnName)
             Else
-                para = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                para = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(para)
             End If
             Return para

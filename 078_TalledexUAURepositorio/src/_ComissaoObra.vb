@@ -810,7 +810,7 @@ Partial Public MustInherit Class _ComissaoObra
             If Me._joinparameter.JoinConditions.ContainsKey(fromcolumn) Then
                 jc = Me._joinparameter.JoinConditions(fromcolumn)
             Else
-                jc = New JoinCondition(fromcolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromcolumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1346,7 +1346,7 @@ Public MustInherit Class _ComissaoParcelamento : Inherits Talledex.UAU.DAL.SqlCl
             If Me._joinparameter.JoinConditions.ContainsKey(TableTeste) Then
                 Return Me._joinparameter.JoinConditions(TableTeste)
             Else
-                Dim conditionParameter As JoinCondition = New JoinCondition(TableTeste, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim conditionParameter As JoinCondition = New JoinCondition(TableTeste, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(conditionParameter)
                 Return conditionParameter
             End If

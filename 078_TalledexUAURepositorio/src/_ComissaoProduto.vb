@@ -764,7 +764,7 @@ Public MustInherit Class _ComissaoProduto
 			If Me._joinparameter.JoinConditions.ContainsKey(ParameterName) Then
 				_JoinCondition = Me._joinparameter.JoinConditions.Item(ParameterName)
 			Else
-				_JoinCondition = New JoinCondition(ParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_JoinCondition = New JoinCondition(ParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(_JoinCondition)
 			End If
 			

@@ -1127,7 +1127,7 @@ Public MustInherit Class _ComissaoUnidadePer
 			If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
 				_joinCondition = _joinparameter.JoinConditions(FromColumnName )
 			Else
-				_joinCondition = New JoinCondition(FromColumnName, ColumnParameter)
+				_joinCondition = New JoinCondition(FromColumnName, ColumnParameter, Nothing, Operand)
 				_joinparameter.AddJoinCondition(_joinCondition)
 			End If
        

@@ -1743,7 +1743,7 @@ Public MustInherit Class _CompIns
 			End If
 			' A repeated call with the same key returns the stored condition as it is.
 			If Not Me._joinparameter.JoinConditions.ContainsKey(columnalias) Then
-				joinConditon = New JoinCondition(columnalias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinConditon = New JoinCondition(columnalias, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinConditon)
 			Else
 				joinConditon = Me._joinparameter.JoinConditions(columnalias)

@@ -1532,7 +1532,7 @@ Public MustInherit Class _Composicoes
             Else
                 ' The new condition passes Nothing as its last argument, where the TearOff
                 ' properties pass "Composicoes".
-                Condition = New JoinCondition(field, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                Condition = New JoinCondition(field, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Condition)
             End If
 

@@ -1639,7 +1639,7 @@ Public MustInherit Class _CondicaoAmbientalTrabalho
 			If Me._joinparameter.JoinConditions.ContainsKey(strColumn) Then
 				oJoinCondition = Me._joinparameter.JoinConditions(strColumn)
 			Else
-				oJoinCondition = New JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				oJoinCondition = New JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(oJoinCondition)
 			End If
 

@@ -1283,9 +1283,9 @@ Public MustInherit Class _ConfigAprovacaoGrupoDeEmpresa
 				If Me._joinparameter.JoinConditions.ContainsKey(left) Then
 					res = Me._joinparameter.JoinConditions(left)
 				Else
-					' A new condition always uses Operand.Equal and passes Nothing as the last
+					' A new condition uses the given operand and passes Nothing as the last
 					' argument, whereas TearOffJoinParameter passes this table's name there.
-					res = new Talledex.UAU.DAL.JoinCondition(left, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					res = new Talledex.UAU.DAL.JoinCondition(left, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(res)
 				End If 
 				Return res

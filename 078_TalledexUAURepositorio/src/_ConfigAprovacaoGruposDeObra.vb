@@ -1678,7 +1678,7 @@ Public MustInherit Class _ConfigAprovacaoGruposDeObra
 		End Sub
 
 		''' <summary>
-		''' Operand has no effect on a new condition, which is always created with Equal.
+		''' A new condition is created with Operand, Equal by default.
 		''' </summary>
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
 										ByVal ColumnParameter As UAUADODB.Parameter, _
@@ -1701,7 +1701,7 @@ Public MustInherit Class _ConfigAprovacaoGruposDeObra
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				where = _joinparameter.JoinConditions(key)
 			Else
-				where = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 

@@ -746,7 +746,7 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 				Return Me._joinparameter.JoinConditions.Item(column)
 			End If
 				
-			Dim condition As JoinCondition = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)            
+			Dim condition As JoinCondition = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)            
 			Me._joinparameter.AddJoinCondition(condition)            
 			Return condition
 		End Function			

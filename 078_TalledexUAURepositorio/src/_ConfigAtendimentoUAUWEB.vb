@@ -1092,7 +1092,7 @@ Public MustInherit Class _ConfigAtendimentoUAUWEB
 
     			Else
 
-        			Dim _joinCondition as JoinCondition = New JoinCondition(JoinKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+        			Dim _joinCondition as JoinCondition = New JoinCondition(JoinKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(_joinCondition)
 
         			Return _joinCondition

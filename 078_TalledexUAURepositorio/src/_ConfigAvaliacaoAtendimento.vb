@@ -836,7 +836,7 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 			If _joinparameter.JoinConditions.ContainsKey(ColumnJoinName) Then
 				condition = _joinparameter.JoinConditions(ColumnJoinName)
 			Else					
-				condition = New JoinCondition(ColumnJoinName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(ColumnJoinName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 	

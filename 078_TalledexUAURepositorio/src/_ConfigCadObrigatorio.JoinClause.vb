@@ -52,7 +52,7 @@ Partial Public MustInherit Class _ConfigCadObrigatorio
             if(Me._joinparameter.JoinConditions.ContainsKey(column))
                 where = Me._joinparameter.JoinConditions.Item(column)
             else
-          where = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+          where = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             end if
       Return where

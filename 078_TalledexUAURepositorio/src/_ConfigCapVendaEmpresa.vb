@@ -545,7 +545,7 @@ Inherits SqlClientEntity
             If Me._joinparameter.JoinConditions.ContainsKey(fromClauseKey) Then
                 where = Me._joinparameter.JoinConditions(fromClauseKey)
             Else
-                where = New JoinCondition(fromClauseKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(fromClauseKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)   
             End If
         

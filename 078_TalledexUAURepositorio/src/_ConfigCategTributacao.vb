@@ -998,7 +998,7 @@ Public MustInherit Class _ConfigCategTributacao
 				return Me._joinparameter.JoinConditions.Item(mycol)
 			End If
 			
-			Dim where As JoinCondition = New JoinCondition(mycol, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim where As JoinCondition = New JoinCondition(mycol, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(where)
 
 			return where

@@ -133,7 +133,7 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
             Else
                 ' Unlike the TearOff properties, this passes Nothing rather than a table name
                 ' as the last argument.
-                JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCondition)
             End If
 

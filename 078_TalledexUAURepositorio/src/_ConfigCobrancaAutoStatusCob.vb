@@ -554,7 +554,7 @@ Public MustInherit Class _ConfigCobrancaAutoStatusCob
 			If _joinparameter.JoinConditions.ContainsKey(tableName) Then
 				where = _joinparameter.JoinConditions(tableName)
 			Else
-				where = New JoinCondition(tableName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(tableName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 			

@@ -1006,7 +1006,7 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParcGrupo
 			If _joinparameter.JoinConditions.ContainsKey(joinColumn) Then
 				joinCondition = _joinparameter.JoinConditions.Item(joinColumn)
 			Else
-				joinCondition = New JoinCondition(joinColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(joinColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 

@@ -2063,7 +2063,7 @@ End Class
 			Else
 				' Conditions created here pass Nothing as the last argument, whereas the
 				' per-column properties pass "ConfigContabilGrupoDeEmpresa".
-				jc = New JoinCondition(condColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(condColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

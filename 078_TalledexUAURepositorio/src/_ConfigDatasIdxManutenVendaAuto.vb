@@ -1111,7 +1111,7 @@ Public MustInherit Class _ConfigDatasIdxManutenVendaAuto
             If Me._joinparameter.JoinConditions.ContainsKey(clmName) Then
                 join = Me._joinparameter.JoinConditions(clmName)
             Else
-                join = New JoinCondition(clmName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(clmName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

@@ -245,7 +245,7 @@ Partial Public MustInherit Class _ConfigEmpresas
             If _joinparameter.JoinConditions.ContainsKey(nomeColuna) Then
                 condicao = _joinparameter.JoinConditions(nomeColuna)
             Else
-                condicao = New JoinCondition(nomeColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(nomeColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
             Return condicao

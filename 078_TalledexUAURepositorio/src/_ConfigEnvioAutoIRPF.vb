@@ -1130,7 +1130,7 @@ Public MustInherit Class _ConfigEnvioAutoIRPF
 			If Me._joinparameter.JoinConditions.ContainsKey(strColumnName) Then
 				ret = Me._joinparameter.JoinConditions(strColumnName)
 			Else
-				ret = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				ret = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(ret)
 			End If
 

@@ -995,7 +995,7 @@ Partial Public MustInherit Class _ConfigEnvioAutoIRPFObra
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 _condition = _joinparameter.JoinConditions(columnName)
             Else
-                _condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(_condition)
             End If
 

@@ -1843,7 +1843,7 @@ Public MustInherit Class _ConfigFinanceiroGrupoDeEmpresa
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				condicao = Me._joinparameter.JoinConditions(ColumnName)
 			Else
-				condicao = New JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				condicao = New JoinCondition(ColumnName, ColumnParameter, String.Empty, Operand, false, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condicao)
 			End If
 

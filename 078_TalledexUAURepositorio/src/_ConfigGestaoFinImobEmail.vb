@@ -957,7 +957,7 @@ Public MustInherit Class _ConfigGestaoFinImobEmail
             If _joinparameter.JoinConditions.ContainsKey(objName) Then
                 o = _joinparameter.JoinConditions.Item(objName)
             Else
-                o = New JoinCondition(objName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                o = New JoinCondition(objName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(o)
             End If
 

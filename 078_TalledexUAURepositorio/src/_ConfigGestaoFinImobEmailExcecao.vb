@@ -1106,7 +1106,7 @@ Public MustInherit Class _ConfigGestaoFinImobEmailExcecao
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 join = _joinparameter.JoinConditions(columnName)
             Else
-                join = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
 

@@ -1005,7 +1005,7 @@ Public Class AggregateClause
       If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
           ret = _joinparameter.JoinConditions(ColumnName) 
       Else
-          ret = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+          ret = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
           _joinparameter.AddJoinCondition(ret)
       End If
 

@@ -983,7 +983,7 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasPreFin
 			IF Me._joinparameter.JoinConditions.ContainsKey(column) THen
 				joincondition = Me._joinparameter.JoinConditions(column)
 			Else
-				joincondition = New DAL.JoinCondition(column, ColumnParameter)
+				joincondition = New DAL.JoinCondition(column, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(joincondition)
 			End IF
 

@@ -818,7 +818,7 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasRecebidas
             If _joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
                 Return Me._joinparameter.JoinConditions(fromColumnName)
             Else
-                Dim join As JoinCondition = New JoinCondition(fromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim join As JoinCondition = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
                 Return join
             End If

@@ -1395,7 +1395,7 @@ Public MustInherit Class _ConfigIntegracoes
             If _joinparameter.JoinConditions.ContainsKey(formatted_name) Then
                 jc = _joinparameter.JoinConditions(formatted_name)
             Else
-                jc = New JoinCondition(formatted_name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(formatted_name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -938,7 +938,7 @@ Public MustInherit Class _ConfigLGPD
 			If Me._joinparameter.JoinConditions.ContainsKey(FromColumnNameString) Then
                    objJoinCondition = Me._joinparameter.JoinConditions(FromColumnNameString)
 			Else
-                   objJoinCondition = New JoinCondition(FromColumnNameString, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   objJoinCondition = New JoinCondition(FromColumnNameString, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(objJoinCondition)
 			End If
   

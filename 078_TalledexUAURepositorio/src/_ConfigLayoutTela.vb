@@ -778,7 +778,7 @@ Public MustInherit Class _ConfigLayoutTela
             If Me._joinparameter.JoinConditions.ContainsKey(FromField) Then
                 cond = Me._joinparameter.JoinConditions(FromField)
             Else
-                cond = New JoinCondition(FromField, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                cond = New JoinCondition(FromField, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				
                 Me._joinparameter.AddJoinCondition( cond )
 				

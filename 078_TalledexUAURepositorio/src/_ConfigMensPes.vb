@@ -827,7 +827,7 @@ Public MustInherit Class _ConfigMensPes
 
                 retorno = Me._joinparameter.JoinConditions(nick)
             Else
-                retorno = New JoinCondition(nick, ColumnParameter,"", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                retorno = New JoinCondition(nick, ColumnParameter,"", Operand, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(retorno )
             End If

@@ -1402,7 +1402,7 @@ Public MustInherit Class _ConfigNovoPlanoIdxManutenVendaAuto
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				jc = _joinparameter.JoinConditions(columnName)
 			Else
-				jc = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc

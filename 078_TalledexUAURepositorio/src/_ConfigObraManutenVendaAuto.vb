@@ -506,7 +506,7 @@ Public MustInherit Class _ConfigObraManutenVendaAuto
            If _joinparameter.JoinConditions.ContainsKey(key) Then
                joinCond = _joinparameter.JoinConditions.Item(key)
            Else
-               joinCond = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               joinCond = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                _joinparameter.AddJoinCondition(joinCond)
            End If
            Return joinCond

@@ -2180,7 +2180,7 @@ Public MustInherit Class _ConfigPadraoEmail
             If Me._joinparameter.JoinConditions.ContainsKey(tempColumnJoin) Then
                 where = Me._joinparameter.JoinConditions.Item(tempColumnJoin)
             Else                      
-                where = New JoinCondition(tempColumnJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(tempColumnJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)  
             End If
         

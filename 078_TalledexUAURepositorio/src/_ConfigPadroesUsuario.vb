@@ -757,7 +757,7 @@ Public MustInherit Class _ConfigPadroesUsuario
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jc = _joinparameter.JoinConditions(ColumnName)
             Else
-                jc = New JoinCondition(ColumnName, ColumnParameter)
+                jc = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -947,7 +947,7 @@ Public MustInherit Class _ConfigParcelasVendaAuto
 		    If Me._joinparameter.JoinConditions.ContainsKey(Col) Then
 		        joinCondition = Me._joinparameter.JoinConditions(Col)
             Else
-                joinCondition = new JoinCondition(Col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = new JoinCondition(Col, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
 		    End If
 		

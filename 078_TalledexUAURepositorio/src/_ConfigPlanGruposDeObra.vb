@@ -2147,7 +2147,7 @@ Public MustInherit Class _ConfigPlanGruposDeObra
 				Return j
 			End If
 			
-			j = New JoinCondition(fj, ColumnParameter, "",WhereParameter.Operand.Equal,False,Nothing,Nothing)
+			j = New JoinCondition(fj, ColumnParameter, "",Operand,False,Nothing,Nothing)
 			_joinparameter.AddJoinCondition(j)
 
 			Return j

@@ -1019,7 +1019,7 @@ Public MustInherit Class _ConfigPrimeiroJurosManutenVendaAuto
             If _joinparameter.JoinConditions.ContainsKey(WColumn) Then
                 Return _joinparameter.JoinConditions.Item(WColumn)
             Else
-                Dim jc As New JoinCondition(WColumn, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim jc As New JoinCondition(WColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
                 Return jc
             End If

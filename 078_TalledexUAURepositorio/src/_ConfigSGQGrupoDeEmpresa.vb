@@ -362,7 +362,7 @@ Public MustInherit Class _ConfigSGQGrupoDeEmpresa
             If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
                 jc = _joinparameter.JoinConditions(FromColumnName)
             Else
-                jc = new JoinCondition(FromColumnName,ColumnParameter, "", WhereParameter.Operand.Equal, false, nothing, nothing)
+                jc = new JoinCondition(FromColumnName,ColumnParameter, "", Operand, false, nothing, nothing)
                 _joinparameter.AddJoinCondition(jc)
             
             End If

@@ -614,7 +614,7 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
 		       jc = Me._joinparameter.JoinConditions(Key)
 		   Else
 		       ' Reached only when no condition is stored under this key yet.
-		       jc = new JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal)
+		       jc = new JoinCondition(Key, ColumnParameter, "", Operand)
 		       Me._joinparameter.AddJoinCondition(jc)
 		   End If
 		   Return jc

@@ -582,7 +582,7 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroPresumido
 				JoinC = DirectCast(Me._joinparameter.JoinConditions(ColumnLeft), Talledex.UAU.DAL.JoinCondition)
 			Else
 
-                JoinC = New Talledex.UAU.DAL.JoinCondition(ColumnLeft, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinC = New Talledex.UAU.DAL.JoinCondition(ColumnLeft, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JoinC)
 			End If
             Return JoinC

@@ -922,7 +922,7 @@ End Class
 				If _joinparameter.JoinConditions.ContainsKey( WhereConditionClause ) Then
 					condition = _joinparameter.JoinConditions( WhereConditionClause )
 				Else
-					condition = New JoinCondition( WhereConditionClause, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing )
+					condition = New JoinCondition( WhereConditionClause, ColumnParameter, "", Operand, False, Nothing, Nothing )
 					_joinparameter.AddJoinCondition(condition)
 				End If
 

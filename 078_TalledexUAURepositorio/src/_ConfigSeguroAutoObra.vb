@@ -573,7 +573,7 @@ Public MustInherit Class _ConfigSeguroAutoObra
             If Me._joinparameter.JoinConditions.ContainsKey(t_conditionKey) Then
                 t_joinCondition = Me._joinparameter.JoinConditions(t_conditionKey)
             Else
-                t_joinCondition = New JoinCondition(t_conditionKey, ColumnParameter)
+                t_joinCondition = New JoinCondition(t_conditionKey, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(t_joinCondition)
             End If
 

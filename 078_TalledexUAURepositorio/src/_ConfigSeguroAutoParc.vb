@@ -885,7 +885,7 @@ Public MustInherit Class _ConfigSeguroAutoParc
             If (Me._joinparameter.JoinConditions.ContainsKey(_ColumnName)) Then
                 cond = Me._joinparameter.JoinConditions(_ColumnName)
             Else
-                cond = New JoinCondition(_ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                cond = New JoinCondition(_ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(cond)
             End If
 

@@ -1600,7 +1600,7 @@ End Sub
 			If _joinparameter.JoinConditions.ContainsKey(sqlColumnName) Then
 					condition = _joinparameter.JoinConditions.Item(sqlColumnName)
 			Else
-					condition = New JoinCondition(sqlColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					condition = New JoinCondition(sqlColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(condition)
 			End If
 

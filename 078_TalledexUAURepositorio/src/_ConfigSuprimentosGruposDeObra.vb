@@ -1993,7 +1993,7 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
 			If _joinparameter.JoinConditions.ContainsKey(KeyValueFrom) Then
 				jcp = _joinparameter.JoinConditions(KeyValueFrom)
 			Else
-				jcp = New JoinCondition(KeyValueFrom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jcp = New JoinCondition(KeyValueFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jcp)
 			End If
 			Return jcp

@@ -1179,8 +1179,8 @@ Public MustInherit Class _ConfigTributacao
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) then
                 oJoinCondition = Me._joinparameter.JoinConditions(columnName)
             Else
-                ' A new condition starts with an empty value and the Equal operand.
-                oJoinCondition =  new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A new condition starts with an empty value and the given operand.
+                oJoinCondition =  new JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(oJoinCondition)
             End If
             

@@ -519,7 +519,7 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
             Else
                 ' The new condition is registered on the join parameter before it is returned. A
                 ' second call with the same key then finds it on the branch above.
-                joinCondition = New JoinCondition(QualifyFromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(QualifyFromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
             End If
 

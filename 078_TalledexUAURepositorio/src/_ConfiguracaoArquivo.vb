@@ -711,7 +711,7 @@ Public MustInherit Class _ConfiguracaoArquivo
             If _joinparameter.JoinConditions.ContainsKey(coluna) Then
                 condicao = _joinparameter.JoinConditions(coluna)
             Else
-                condicao = New JoinCondition(coluna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
 

@@ -832,7 +832,7 @@ Public MustInherit Class _ConfiguracaoEmail
             If ( _joinparameter.JoinConditions.ContainsKey([alias]) ) Then
                 c = _joinparameter.JoinConditions([alias])
             Else
-                c = new JoinCondition([alias], ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                c = new JoinCondition([alias], ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(c)
             End If
             Return c

@@ -805,7 +805,7 @@ Public MustInherit Class _ConfiguracaoExtratoCliente
             If (Me._joinparameter.JoinConditions.ContainsKey(UsedColumnName)) Then
                 jc = Me._joinparameter.JoinConditions(UsedColumnName)
             Else
-                jc = New JoinCondition(UsedColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(UsedColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc

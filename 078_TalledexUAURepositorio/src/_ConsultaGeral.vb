@@ -1675,7 +1675,7 @@ Public MustInherit Class _ConsultaGeral
 			If Me._joinparameter.JoinConditions.ContainsKey(strKeyJoinCondition) Then
 				AddJoinCondition = Me._joinparameter.JoinConditions.Item(strKeyJoinCondition)
 			Else
-				AddJoinCondition = new Talledex.UAU.DAL.JoinCondition(strKeyJoinCondition, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				AddJoinCondition = new Talledex.UAU.DAL.JoinCondition(strKeyJoinCondition, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(AddJoinCondition)
 			End If
 

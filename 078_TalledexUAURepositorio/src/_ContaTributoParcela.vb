@@ -814,7 +814,7 @@ Public MustInherit Class _ContaTributoParcela
 
 				Else
 
-					clause = New JoinCondition(fromColumnName, columnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					clause = New JoinCondition(fromColumnName, columnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(clause)
 
 				End If

@@ -1321,7 +1321,7 @@ Inherits SqlClientEntity
             If Me._joinparameter.JoinConditions.ContainsKey(_key) Then
                 _join = Me._joinparameter.JoinConditions.Item(_key)
             Else
-                _join = New JoinCondition(_key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _join = New JoinCondition(_key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_join)
             End If
             Return _join

@@ -414,7 +414,7 @@ Partial Public MustInherit Class _ContasPagas
 			If _joinparameter.JoinConditions.ContainsKey( FromColumnText) Then
 				CreatedJoinCondition = _joinparameter.JoinConditions(FromColumnText)
 			Else
-				CreatedJoinCondition = New JoinCondition( FromColumnText, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				CreatedJoinCondition = New JoinCondition( FromColumnText, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				' Registration goes through the JoinParameter, so the new condition is found by
 				' ContainsKey on the next call with the same text.
 				_joinparameter.AddJoinCondition(CreatedJoinCondition)

@@ -129,7 +129,7 @@ Partial Public MustInherit Class _ContasReceber
 		End Sub
 
 		''' <summary>
-		''' Adds an equality join condition for one column, or returns the condition already
+		''' Adds a join condition for one column, or returns the condition already
 		''' registered under the same key. FromJoinClause decides whether the column is qualified by
 		''' another clause's alias.
 		''' </summary>
@@ -156,7 +156,7 @@ Partial Public MustInherit Class _ContasReceber
 			If Not(Me._joinparameter.JoinConditions.ContainsKey(localitem)) Then
 				' The condition is registered on the join parameter before it is returned, so the
 				' caller receives the same object that the join uses.
-				result = New JoinCondition(localitem, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				result = New JoinCondition(localitem, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(result)
 			Else
 				' The stored condition is returned as is, so callers that modify it change the

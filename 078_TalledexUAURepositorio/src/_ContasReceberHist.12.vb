@@ -261,7 +261,7 @@ Partial Public MustInherit Class _ContasReceberHist
                 ' The new condition is named by the key and carries the column parameter. It is
                 ' registered on the join parameter before being returned, so the caller gets the
                 ' registered instance.
-                j = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
             End If
 

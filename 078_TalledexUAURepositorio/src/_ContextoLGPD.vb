@@ -488,7 +488,7 @@ Public MustInherit Class _ContextoLGPD
                 Return _joinparameter.JoinConditions(keyString)
             End If
 
-            Dim lx As JoinCondition = New JoinCondition(keyString, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim lx As JoinCondition = New JoinCondition(keyString, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(lx)
             Return lx
         End Function

@@ -959,7 +959,7 @@ Public MustInherit Class _ContratoEspecial
 			If Me._joinparameter.JoinConditions.ContainsKey(fromParam) Then
 				joinCondition = Me._joinparameter.JoinConditions.Item(fromParam)
 			Else
-				joinCondition = New JoinCondition(fromParam, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(fromParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition( joinCondition)
 			End IF
 			

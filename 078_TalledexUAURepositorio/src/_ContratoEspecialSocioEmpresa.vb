@@ -1182,7 +1182,7 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
             If Me._joinparameter.JoinConditions.ContainsKey(fromClauseName) Then
                 jc = Me._joinparameter.JoinConditions(fromClauseName)
             Else
-                jc = New JoinCondition(fromClauseName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromClauseName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -816,7 +816,7 @@ Public MustInherit Class _ContratoPl
                 Return Me._joinparameter.JoinConditions(ColumnName)
             End If
 
-            Dim joinc As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim joinc As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(joinc)
 
             Return joinc

@@ -898,7 +898,7 @@ Public MustInherit Class _ContratoSocial
 				Return Join
 			End If
 
-			Join = New JoinCondition(Column,ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Join = New JoinCondition(Column,ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(Join)
 
 			Return Join

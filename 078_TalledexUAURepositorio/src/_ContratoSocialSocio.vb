@@ -1479,7 +1479,7 @@ Public MustInherit Class _ContratoSocialSocio
             If _joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
                 _JoinCondition = _joinparameter.JoinConditions(_ColumnName)
             Else
-                _JoinCondition = New JoinCondition(_ColumnName, ColumnParameter)
+                _JoinCondition = New JoinCondition(_ColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(_JoinCondition)
             End If
             Return _JoinCondition

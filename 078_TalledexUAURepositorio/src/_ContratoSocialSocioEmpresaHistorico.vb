@@ -2086,10 +2086,10 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = _joinparameter.JoinConditions(columnName)
             Else
-                ' A new condition starts with an empty value and the Equal operand. It is
+                ' A new condition starts with an empty value and the given operand. It is
                 ' added to the JoinParameter's dictionary, so it persists after this
                 ' JoinClause object is gone.
-                condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

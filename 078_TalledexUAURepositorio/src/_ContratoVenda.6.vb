@@ -583,7 +583,7 @@ Partial Public MustInherit Class _ContratoVenda
 			Else
 				' Added only when the key is absent, so the dictionary holds at most one condition
 				' per qualified column name.
-				jc = New JoinCondition(fromName, ColumnParameter, "", WhereParameter.Operand.AND_Renamed, False, Nothing, Nothing)
+				jc = New JoinCondition(fromName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
             Return jc

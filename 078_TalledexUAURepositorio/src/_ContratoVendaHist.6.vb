@@ -797,7 +797,7 @@ Partial Public MustInherit Class _ContratoVendaHist
             Else
                 ' A new condition is registered on the shared JoinParameter before it is
                 ' returned, so the caller receives an object that the query already holds.
-                join = New JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
 
             End If

@@ -3134,7 +3134,7 @@ Public MustInherit Class _ContratoVendaMedicao
             Else
                 ' A condition created here has Nothing as its table tag, unlike the tear-off
                 ' conditions tagged "ContratoVendaMedicao".
-                ResultJoinCondo = New JoinCondition(JoinKeyName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ResultJoinCondo = New JoinCondition(JoinKeyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(ResultJoinCondo)
             End If
 

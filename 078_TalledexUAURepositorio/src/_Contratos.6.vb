@@ -459,7 +459,7 @@ Partial Public MustInherit Class _Contratos
 			Else
 				' Unlike the TearOff getters, the table argument here is Nothing. The column key
 				' alone identifies the condition in the dictionary.
-				where = New Talledex.UAU.DAL.JoinCondition(column, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New Talledex.UAU.DAL.JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 

@@ -3382,7 +3382,7 @@ Public MustInherit Class _ContratosHist
 
             Else
 
-                jc = New JoinCondition(sColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(sColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
 
             End If

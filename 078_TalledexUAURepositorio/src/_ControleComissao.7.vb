@@ -394,9 +394,9 @@ Partial Public MustInherit Class _ControleComissao
             If Me._joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
                 jc = Me._joinparameter.JoinConditions.Item(FromColumnName)
             Else
-                ' A new condition is built with the Equal operand and the column parameter on its
+                ' A new condition is built with the given operand and the column parameter on its
                 ' right side.
-                jc = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' Adding it to the JoinParameter is what makes the lookup above find it on later
                 ' calls with the same source column.
                 Me._joinparameter.AddJoinCondition(jc)

@@ -539,7 +539,7 @@ Partial Public MustInherit Class _ControleComissaoHist
             Else
                 ' The new condition gets the computed key together with the ColumnParameter as
                 ' given, with its "@" still in place.
-                JCond = New JoinCondition(Column_, ColumnParameter)
+                JCond = New JoinCondition(Column_, ColumnParameter, Nothing, Operand)
 
                 ' New conditions are added through the join parameter rather than written into
                 ' JoinConditions directly.

@@ -2098,7 +2098,7 @@ Public MustInherit Class _ControleSPCSerasa
             If Me._joinparameter.JoinConditions.ContainsKey(NomeAlias) Then
                 result = Me._joinparameter.JoinConditions.Item(NomeAlias)
             Else
-                result = New Talledex.UAU.DAL.JoinCondition(NomeAlias, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New Talledex.UAU.DAL.JoinCondition(NomeAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(result)
             End If
             Return result

@@ -1334,7 +1334,7 @@ Public MustInherit Class _ControleValorLimitePlanejado
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jp = _joinparameter.JoinConditions(ColumnName)
             Else
-                jp = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jp = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jp)
             End If
 

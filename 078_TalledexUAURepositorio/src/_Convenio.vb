@@ -1324,9 +1324,9 @@ MustInherit Public Class _Convenio
             If _joinparameter.JoinConditions.ContainsKey(strColumn) Then
                 JC = _joinparameter.JoinConditions(strColumn)
             Else
-                ' Each new condition is created with an empty third argument and the Equal
+                ' Each new condition is created with an empty third argument and the given
                 ' operand.
-                JC = New JoinCondition(strColumn,ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal)
+                JC = New JoinCondition(strColumn,ColumnParameter, "", Operand)
                 _joinparameter.AddJoinCondition(JC)
             End If
             Return JC

@@ -1135,7 +1135,7 @@ Public MustInherit Class _ConversaoUnidEspecifica
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				where = Me._joinparameter.JoinConditions(columnName)
 			Else
-				where = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				where = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 

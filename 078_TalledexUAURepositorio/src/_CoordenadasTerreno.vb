@@ -1003,7 +1003,7 @@ Public MustInherit Class _CoordenadasTerreno
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 result = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                result = New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(result)
             End If
 

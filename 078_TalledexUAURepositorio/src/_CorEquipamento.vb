@@ -850,7 +850,7 @@ Public MustInherit Class _CorEquipamento : Inherits SqlClientEntity
             If Me._joinparameter.JoinConditions.ContainsKey(FromColumn) Then
                 jcW = Me._joinparameter.JoinConditions.Item(FromColumn)
             Else
-                jcW = New JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcW = New JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jcW)
             End If
 

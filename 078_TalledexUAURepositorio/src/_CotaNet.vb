@@ -1376,7 +1376,7 @@ Public MustInherit Class _CotaNet
                 Return _joinparameter.JoinConditions(column)
             Else
 
-                Dim j As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(column, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim j As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
                 Return j
 

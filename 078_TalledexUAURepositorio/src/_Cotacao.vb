@@ -2326,7 +2326,7 @@ Public MustInherit Class _Cotacao
                 ' TearOff properties pass "Cotacao". A bare-name call here and a TearOff
                 ' property for the same column share one key. Whichever runs first creates the
                 ' entry, and the other returns it.
-                condicao = New JoinCondition(nomeColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(nomeColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
             Return condicao

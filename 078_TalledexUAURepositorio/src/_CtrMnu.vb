@@ -593,7 +593,7 @@ Public MustInherit Class _CtrMnu
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				JC = Me._joinparameter.JoinConditions.Item(columnName)
 			Else
-				JC = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JC = new JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JC)
 			End If
 

@@ -867,7 +867,7 @@ End If
 If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 condition = _joinparameter.JoinConditions(columnName)
 Else
-condition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+condition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 _joinparameter.AddJoinCondition(condition)
 End If
 Return condition

@@ -802,7 +802,7 @@ Inherits ListJoinsParameter
                 If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                     return _joinparameter.JoinConditions(ColumnName)
                 Else
-                    Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                    Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                     _joinparameter.AddJoinCondition(join)
                     return join                    
                 End If

@@ -944,7 +944,7 @@ Public MustInherit Class _CustaProprietarioCustaImovel
             If _joinParameter.JoinConditions.ContainsKey(Key) Then
                 JoinCond = _joinParameter.JoinConditions(Key)
             Else
-                JoinCond = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinParameter.AddJoinCondition(JoinCond)
             End If
 

@@ -1932,7 +1932,7 @@ Public class JoinClause
 
 			Else
 
-                   cond = New JoinCondition(strName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   cond = New JoinCondition(strName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                    _joinparameter.AddJoinCondition(cond)
 
 			End If		

@@ -1092,7 +1092,7 @@ Public MustInherit Class _CustasProprietarioContasReceber
 
         ''' <summary>
         ''' Returns the existing condition when the key is already present; otherwise it creates one
-        ''' with operand Igual and registers it. Calling twice with the same column and source
+        ''' with the given operand and registers it. Calling twice with the same column and source
         ''' returns the same object, so no duplicate condition is added.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition
@@ -1113,7 +1113,7 @@ Public MustInherit Class _CustasProprietarioContasReceber
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 cond = _joinparameter.JoinConditions(key)
             Else
-                cond = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                cond = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(cond)
             End If
 

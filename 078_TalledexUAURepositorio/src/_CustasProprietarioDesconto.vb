@@ -1629,7 +1629,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Else
 
-					where = New JoinCondition(FromTableColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					where = New JoinCondition(FromTableColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(where)							
 											
 				End If

@@ -2336,7 +2336,7 @@ Public MustInherit Class _CustasProprietarioDivisao
             If (_joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
                 condicao = _joinparameter.JoinConditions(ColumnName)
             Else
-                condicao = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
     

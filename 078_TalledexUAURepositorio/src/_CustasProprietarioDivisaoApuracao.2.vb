@@ -1022,7 +1022,7 @@ Partial Public MustInherit Class _CustasProprietarioDivisaoApuracao
             If _joinparameter.JoinConditions.ContainsKey(CampoOrigem) Then
                 jc = _joinparameter.JoinConditions.Item(CampoOrigem)
             Else
-                jc = New JoinCondition(CampoOrigem, ColumnParameter, "", WhereParameter.Operand.IgualA, False, Nothing, Nothing)
+                jc = New JoinCondition(CampoOrigem, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

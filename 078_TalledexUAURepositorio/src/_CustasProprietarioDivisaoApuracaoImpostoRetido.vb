@@ -1075,7 +1075,7 @@ Public MustInherit Class _CustasProprietarioDivisaoApuracaoImpostoRetido
 				joinCondition = Me._joinparameter.JoinConditions(ColumnName)
 			Else
 
-				joinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 										 
 				Me._joinparameter.AddJoinCondition(joinCondition)
 

@@ -694,7 +694,7 @@ Partial Public MustInherit Class _CustasProprietarioRetencao
             If  _joinparameter.JoinConditions.ContainsKey(ToColumn) Then
                 ToJoinCondition = _joinparameter.JoinConditions(ToColumn)
             Else
-                ToJoinCondition = New JoinCondition(ToColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ToJoinCondition = New JoinCondition(ToColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(ToJoinCondition)
             End If
 

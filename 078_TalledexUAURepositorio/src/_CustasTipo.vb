@@ -1821,7 +1821,7 @@ Public MustInherit Class _CustasTipo
             If Me._joinparameter.JoinConditions.ContainsKey(joinKey) Then
                 jCondition = Me._joinparameter.JoinConditions(joinKey)
             Else
-                jCondition = New JoinCondition(joinKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jCondition = New JoinCondition(joinKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition (jCondition)
             End If
             Return jCondition			

@@ -1118,7 +1118,7 @@ End Class
 			If _joinparameter.JoinConditions.ContainsKey(ColumnNameParent) Then
 				jc = _joinparameter.JoinConditions.Item(ColumnNameParent)
 			Else
-				jc = new JoinCondition(ColumnNameParent, ColumnParameter, "", UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = new JoinCondition(ColumnNameParent, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc

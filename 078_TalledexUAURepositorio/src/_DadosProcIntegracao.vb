@@ -1496,7 +1496,7 @@ Public MustInherit Class _DadosProcIntegracao
                 Return _joinparameter.JoinConditions(ColumnName)
             Else
 
-                Dim condicao As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim condicao As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
 
                 Return condicao

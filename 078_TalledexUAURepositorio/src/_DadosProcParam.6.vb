@@ -613,7 +613,7 @@ Partial Public MustInherit Class _DadosProcParam
 			Else
 				' A condition is created only for a key not yet present. It is registered through
 				' the join parameter before it is returned.
-				condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.equal, False, Nothing, Nothing)
+				condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

@@ -1904,7 +1904,7 @@ Public MustInherit Class _Dados_Proc
 			If (Me._joinparameter.JoinConditions.ContainsKey( colParam )) Then
 				joincondition = Me._joinparameter.JoinConditions( colParam )
 			Else
-				joincondition = New JoinCondition( colParam , ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joincondition = New JoinCondition( colParam , ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition( joincondition )
 			End If
 			

@@ -1410,7 +1410,7 @@ Public MustInherit Class _Dashboard
 			If Me._joinparameter.JoinConditions.ContainsKey(JoinKey) Then
 				estaParameter = Me._joinparameter.JoinConditions(JoinKey)	
 			Else				
-				estaParameter = New JoinCondition(JoinKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				estaParameter = New JoinCondition(JoinKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	
 				Me._joinparameter.AddJoinCondition(estaParameter)
 			End If

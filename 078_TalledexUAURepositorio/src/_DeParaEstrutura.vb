@@ -720,7 +720,7 @@ Public MustInherit Class _DeParaEstrutura
 				If Me._joinparameter.JoinConditions.ContainsKey(FromTable) Then
 					condicao = Me._joinparameter.JoinConditions(FromTable)
 				Else
-					condicao = New JoinCondition(FromTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					condicao = New JoinCondition(FromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(condicao)
 				End If
 				Return condicao

@@ -841,7 +841,7 @@ End Class
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 c = _joinparameter.JoinConditions(columnName)
             Else
-                c = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.EQUal, False, Nothing, Nothing)
+                c = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(c)
             End If
             Return c

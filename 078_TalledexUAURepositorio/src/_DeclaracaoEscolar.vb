@@ -1449,8 +1449,8 @@ Public MustInherit Class _DeclaracaoEscolar
 
             Else
 
-                ' A new condition is always built with Equal.
-                joinCond = New JoinCondition(WhereColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A new condition is built with the given operand.
+                joinCond = New JoinCondition(WhereColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(joinCond)
 

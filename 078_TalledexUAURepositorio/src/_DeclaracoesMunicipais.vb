@@ -1156,7 +1156,7 @@ Public MustInherit Class _DeclaracoesMunicipais
             If Me._joinparameter.JoinConditions.ContainsKey(realColumnName) Then
                 Return Me._joinparameter.JoinConditions(realColumnName)
             Else
-                Dim join As JoinCondition = New JoinCondition(realColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim join As JoinCondition = New JoinCondition(realColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
                 Return join
             End If

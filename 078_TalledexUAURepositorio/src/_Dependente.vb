@@ -2032,7 +2032,7 @@ Public MustInherit Class _Dependente
             If Me._joinparameter.JoinConditions.ContainsKey(sColumnName) Then
                 RetorneJoin = Me._joinparameter.JoinConditions(sColumnName)
             Else
-                RetorneJoin = New JoinCondition(sColumnName, ColumnParameter)
+                RetorneJoin = New JoinCondition(sColumnName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(RetorneJoin)
             End If
 

@@ -1538,7 +1538,7 @@ Public MustInherit Class _Depreciacao
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Return Me._joinparameter.JoinConditions(ColumnName)
             Else
-                Dim JC As JoinCondition = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim JC As JoinCondition = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JC)
                 Return JC
             End If

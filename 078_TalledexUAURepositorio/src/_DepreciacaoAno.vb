@@ -849,7 +849,7 @@ Public MustInherit Class _DepreciacaoAno
 				If Me._joinparameter.JoinConditions.ContainsKey(strParam) Then
 					condition = Me._joinparameter.JoinConditions.Item(strParam)
 				Else
-					condition = new Talledex.UAU.DAL.JoinCondition(strParam, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					condition = new Talledex.UAU.DAL.JoinCondition(strParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(condition)
 				End If
 

@@ -923,7 +923,7 @@ Public MustInherit Class _DepreciacaoContaContabil
             If _joinparameter.JoinConditions.ContainsKey(string_ColumnJoin) = True Then
                 jc = _joinparameter.JoinConditions(string_ColumnJoin)
             Else
-                jc = New JoinCondition(string_ColumnJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(string_ColumnJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -1588,7 +1588,7 @@ End If
 If Me._joinparameter.JoinConditions.ContainsKey(joinColumnName) Then
 	joinCond = Me._joinparameter.JoinConditions(joinColumnName)
 Else
-	joinCond = New JoinCondition(joinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	joinCond = New JoinCondition(joinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	Me._joinparameter.AddJoinCondition(joinCond)
 End If
 

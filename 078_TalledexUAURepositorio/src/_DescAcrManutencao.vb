@@ -1292,7 +1292,7 @@ Public MustInherit Class _DescAcrManutencao
 				return Me._joinparameter.JoinConditions(ColumnName)
 			End If			
 			
-			Dim JoinCondit As JoinCondition = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim JoinCondit As JoinCondition = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			
 			Me._joinparameter.AddJoinCondition(JoinCondit)
 			

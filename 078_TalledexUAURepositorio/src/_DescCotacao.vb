@@ -861,7 +861,7 @@ Public MustInherit Class _DescCotacao
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 j = _joinparameter.JoinConditions(key)
             Else
-                j = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
             End If
 

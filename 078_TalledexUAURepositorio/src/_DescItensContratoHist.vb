@@ -2032,7 +2032,7 @@ Public MustInherit Class _DescItensContratoHist
 			If  _joinparameter.JoinConditions.ContainsKey(FromColumn) Then
 				where = _joinparameter.JoinConditions(FromColumn)
 			Else
-				where = new JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal,  false, nothing, nothing)
+				where = new JoinCondition(FromColumn, ColumnParameter, "", Operand,  false, nothing, nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 			Return where

@@ -879,7 +879,7 @@ Dim JoinConditionResult as JoinCondition
 If _joinparameter.JoinConditions.ContainsKey(JoinConditionKey) Then
 	JoinConditionResult = _joinparameter.JoinConditions.Item(JoinConditionKey)
 Else
-	JoinConditionResult		= New JoinCondition(JoinConditionKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	JoinConditionResult		= New JoinCondition(JoinConditionKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	_joinparameter.AddJoinCondition(JoinConditionResult)
 End If
 

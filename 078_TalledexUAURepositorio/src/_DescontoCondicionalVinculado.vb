@@ -1816,7 +1816,7 @@ Public MustInherit Class _DescontoCondicionalVinculado
             If _joinparameter.JoinConditions.ContainsKey(CondStr) Then
                 JCondition = _joinparameter.JoinConditions(CondStr)
             Else
-                JCondition = New Talledex.UAU.DAL.JoinCondition(CondStr, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                JCondition = New Talledex.UAU.DAL.JoinCondition(CondStr, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JCondition)
             End If
 

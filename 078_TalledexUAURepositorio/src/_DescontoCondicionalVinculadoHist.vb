@@ -1672,7 +1672,7 @@ End Class
             If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
                 Join = _joinparameter.JoinConditions.Item(FromColumnName)
             Else
-                Join = New Talledex.UAU.DAL.JoinCondition(FromColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Join = New Talledex.UAU.DAL.JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Join)
             End If
 

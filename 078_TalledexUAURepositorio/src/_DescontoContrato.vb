@@ -2513,7 +2513,7 @@ Public MustInherit Class _DescontoContrato
             If _joinparameter.JoinConditions.ContainsKey(LeftColumn) Then
                 jcondition = _joinparameter.JoinConditions(LeftColumn)
             Else
-                jcondition = New JoinCondition(LeftColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcondition = New JoinCondition(LeftColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jcondition)
             End If
             Return jcondition

@@ -1930,7 +1930,7 @@ Public Class JoinClause
 			If _joinparameter.JoinConditions.ContainsKey(stJoinCondition) Then
 				joinCondition = _joinparameter.JoinConditions(stJoinCondition)
 			Else
-				joinCondition = new JoinCondition(stJoinCondition, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = new JoinCondition(stJoinCondition, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 			Return joinCondition

@@ -1046,7 +1046,7 @@ Public Class JoinClause
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
             Ret = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                Ret = new DAL.JoinCondition(ColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Ret = new DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition( Ret )
             End If
 

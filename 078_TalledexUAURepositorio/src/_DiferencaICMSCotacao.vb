@@ -1325,7 +1325,7 @@ MustInherit Public Class _DiferencaICMSCotacao
             if _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Join = _joinparameter.JoinConditions(ColumnName)
             Else
-                Join = New JoinCondition(ColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Join)
             End If
             Return Join

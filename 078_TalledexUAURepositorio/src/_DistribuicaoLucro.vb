@@ -1854,7 +1854,7 @@ Public MustInherit Class _DistribuicaoLucro
 			If Me._joinparameter.JoinConditions.ContainsKey(joinKey) Then
 				condition = Me._joinparameter.JoinConditions.Item(joinKey)
 			Else
-				condition = new JoinCondition(joinKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = new JoinCondition(joinKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 			

@@ -587,7 +587,7 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCap
             If Me._joinparameter.JoinConditions.ContainsKey(NameRefere) Then
                 Result = Me._joinparameter.JoinConditions(NameRefere)
             Else
-                Result = New Talledex.UAU.DAL.JoinCondition(NameRefere, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Result = New Talledex.UAU.DAL.JoinCondition(NameRefere, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(Result)
             End If
 

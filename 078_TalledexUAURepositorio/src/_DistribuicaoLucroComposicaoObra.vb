@@ -651,7 +651,7 @@ End Class
            If Me._joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
                jc = Me._joinparameter.JoinConditions(fromColumnName)
            Else
-               jc = New JoinCondition(fromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               jc = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                Me._joinparameter.AddJoinCondition(jc)
            End If
 

@@ -1400,7 +1400,7 @@ Public function AddJoinCondition( ByVal FromJoinClause As JoinClause, ByVal Colu
 	If Me._joinparameter.JoinConditions.ContainsKey(Column) Then
 		Conditioniterator = Me._joinparameter.JoinConditions(Column)
 	Else
-		Conditioniterator = New JoinCondition(Column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+		Conditioniterator = New JoinCondition(Column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		Me._joinparameter.AddJoinCondition(Conditioniterator)			
 	End If	
 	

@@ -493,7 +493,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValor
 			If Me._joinparameter.JoinConditions.ContainsKey(parName) = True Then
 				where = Me._joinparameter.JoinConditions(parName)
 			Else 
-				where = New JoinCondition(parName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(parName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If  
 

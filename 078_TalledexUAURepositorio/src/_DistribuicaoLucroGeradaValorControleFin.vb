@@ -1287,7 +1287,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorControleFin
 				jc = _joinparameter.JoinConditions(strName)
 				Return jc
 			Else
-				Dim jc As New JoinCondition(strName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim jc As New JoinCondition(strName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 				Return jc
 			End If

@@ -790,7 +790,7 @@ End Class
 		If _joinparameter.JoinConditions.ContainsKey(Key) Then
 			where = _joinparameter.JoinConditions(Key)
 		Else
-			where = New JoinCondition(Key, ColumnParameter)
+			where = New JoinCondition(Key, ColumnParameter, Nothing, Operand)
 			Me._joinparameter.AddJoinCondition(where)
 		End If
 

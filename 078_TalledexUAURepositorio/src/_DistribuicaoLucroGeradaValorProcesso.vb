@@ -1248,7 +1248,7 @@ End Property
 			If _joinparameter.JoinConditions.ContainsKey(lwAlias) then
 				cond = _joinparameter.JoinConditions(lwAlias)
 			Else
-				cond = new JoinCondition(lwAlias, ColumnParameter, string.Empty, WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				cond = new JoinCondition(lwAlias, ColumnParameter, string.Empty, Operand, false, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(cond)
 
 			End If

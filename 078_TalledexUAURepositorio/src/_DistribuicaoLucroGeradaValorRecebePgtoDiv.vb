@@ -2080,7 +2080,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorRecebePgtoDiv
 			If (_joinparameter.JoinConditions.ContainsKey(tableAlias)) Then
 				_join = _joinparameter.JoinConditions(tableAlias)
 			Else
-				_join = New JoinCondition(tableAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_join = New JoinCondition(tableAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(_join)
 			End If
 

@@ -1658,7 +1658,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorTransfBco
             If (_joinparameter.JoinConditions.ContainsKey(originalColumnName)) Then
                 jp = _joinparameter.JoinConditions.Item(originalColumnName)
             Else
-                jp = New JoinCondition(originalColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jp = New JoinCondition(originalColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jp)
             End If
 

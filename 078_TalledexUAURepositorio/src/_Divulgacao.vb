@@ -466,7 +466,7 @@ Public MustInherit Class _Divulgacao
             If Me._joinparameter.JoinConditions.ContainsKey(columnName ) Then
                 condition = Me._joinparameter.JoinConditions(columnName)
             Else
-                condition = new Talledex.UAU.DAL.JoinCondition(columnName,ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing) 
+                condition = new Talledex.UAU.DAL.JoinCondition(columnName,ColumnParameter, "", Operand, False, Nothing, Nothing) 
                 Me._joinparameter.AddJoinCondition(condition)
             End If
             

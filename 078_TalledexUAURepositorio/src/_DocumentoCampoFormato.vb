@@ -654,7 +654,7 @@ Public MustInherit Class _DocumentoCampoFormato
 			If Me._joinparameter.JoinConditions.ContainsKey(paramName) Then
 				jc = Me._joinparameter.JoinConditions(paramName)
 			Else
-				jc = New Talledex.UAU.DAL.JoinCondition(paramName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New Talledex.UAU.DAL.JoinCondition(paramName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -1649,7 +1649,7 @@ Public MustInherit Class _DocumentoParametro
 
             Else
 
-                jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
 
             End If

@@ -924,7 +924,7 @@ Public MustInherit Class _DocumentoTexto
 				Return _join
 			End If
 
-			_join = New JoinCondition(fromcolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			_join = New JoinCondition(fromcolumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(_join)
 			Return _join
 

@@ -1204,7 +1204,7 @@ Public MustInherit Class _EPIAmbTrabalho
 						
 					Dim joinCondition As JoinCondition
 					If Not Me._joinparameter.JoinConditions.ContainsKey(param) Then
-						joinCondition = New JoinCondition(param, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+						joinCondition = New JoinCondition(param, ColumnParameter, "", operand, False, Nothing, Nothing)
 						Me._joinparameter.AddJoinCondition(joinCondition)
 					Else
 						joinCondition = Me._joinparameter.JoinConditions(param)

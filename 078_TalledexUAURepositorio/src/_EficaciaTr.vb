@@ -878,7 +878,7 @@ Public MustInherit Class _EficaciaTr
 				Return Me._joinparameter.JoinConditions(paramName)
 			End If
 
-			Dim where As JoinCondition = New JoinCondition(paramName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim where As JoinCondition = New JoinCondition(paramName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			
 			Return where

@@ -1679,7 +1679,7 @@ Public MustInherit Class _EmailCorporativo
 			If _joinparameter.JoinConditions.ContainsKey(Key) Then
 				jc = _joinparameter.JoinConditions(Key)
 			Else
-				jc = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing) 
+				jc = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing) 
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

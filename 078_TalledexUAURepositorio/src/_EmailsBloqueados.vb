@@ -383,7 +383,7 @@ Public MustInherit Class _EmailsBloqueados
                 retCondition = _joinparameter.JoinConditions(Name)
 
             Else
-                retCondition = New JoinCondition(Name, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                retCondition = New JoinCondition(Name, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(retCondition)
             End If
 

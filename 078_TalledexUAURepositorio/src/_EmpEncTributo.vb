@@ -964,7 +964,7 @@ ByVal Empresa_EncTri As Int16, ByVal NumEnc_EncTri As Int32, ByVal NumTri_EncTri
                 condition = Me._joinparameter.JoinConditions(_columName)
 
             Else
-                condition = New JoinCondition(_columName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(_columName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

@@ -562,7 +562,7 @@ Partial Public MustInherit Class _EmpFiscal
                 JC = Me._joinparameter.JoinConditions(ColumnName)
             Else
                 ' Only reached for a name not yet in JoinConditions, so each key is added once.
-                JC = New JoinCondition(ColumnName, ColumnParameter)
+                JC = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(JC)
             End If
 

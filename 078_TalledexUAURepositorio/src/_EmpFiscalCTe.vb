@@ -561,7 +561,7 @@ Public MustInherit Class _EmpFiscalCTe
             If (Me._joinparameter.JoinConditions.ContainsKey(FiedJoinName)) Then
                 JCondition=Me._joinparameter.JoinConditions(FiedJoinName)
             Else
-                JCondition = New JoinCondition(FiedJoinName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JCondition = New JoinCondition(FiedJoinName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JCondition)
             End If
             Return JCondition

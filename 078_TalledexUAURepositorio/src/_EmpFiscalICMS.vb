@@ -420,7 +420,7 @@ Public MustInherit Class _EmpFiscalICMS
             If _joinparameter.JoinConditions.ContainsKey(_FromColumnName) Then
                 _jc = _joinparameter.JoinConditions(_FromColumnName)
             Else
-                _jc = New JoinCondition(_FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _jc = New JoinCondition(_FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(_jc)
             End If
             Return _jc

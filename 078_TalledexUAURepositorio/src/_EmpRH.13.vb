@@ -252,9 +252,9 @@ Partial Public MustInherit Class _EmpRH
             ' method again with the same column and source clause does not add a duplicate.
             If (Not Me._joinparameter.JoinConditions.ContainsKey(key)) Then
                 ' A new condition is always built with the computed key and ColumnParameter.
-                ' The remaining constructor arguments are fixed here and do not depend on the
-                ' caller.
-                Dim newCondition As New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.None, False, Nothing, Nothing)
+                ' The operand is the one passed in; the remaining constructor arguments are
+                ' fixed here.
+                Dim newCondition As New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(newCondition)
                 result = newCondition
             Else

@@ -1898,7 +1898,7 @@ cmd)
             If (_joinparameter.JoinConditions.ContainsKey(str)) Then
                 result = _joinparameter.JoinConditions(str)
             Else
-                result = New JoinCondition(str, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(str, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(result)
             End If
             Return result

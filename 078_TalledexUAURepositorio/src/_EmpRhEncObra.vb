@@ -2013,7 +2013,7 @@ Public MustInherit Class _EmpRhEncObra
 
 			Dim jc As JoinCondition
 			If Not Me._joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
-				jc = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			Else
 				jc = Me._joinparameter.JoinConditions(FromColumnName)

@@ -590,7 +590,7 @@ Partial Public MustInherit Class _EmpresaESocial
             Else
                 ' A new condition is created only when the key is not yet present, so its
                 ' construction values apply only to the first call for that key.
-                condition = New JoinCondition(key, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, false, Nothing, Nothing)
+                condition = New JoinCondition(key, ColumnParameter, String.Empty, Operand, false, Nothing, Nothing)
                 ' The lookup above finds this condition on a later call only if
                 ' AddJoinCondition stores it under the same key string built here.
                 Me._joinparameter.AddJoinCondition(condition)

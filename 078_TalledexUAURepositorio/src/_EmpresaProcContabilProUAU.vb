@@ -1022,7 +1022,7 @@ Public MustInherit Class _EmpresaProcContabilProUAU
             If Me._joinparameter.JoinConditions.ContainsKey(ColName) Then
                 JCon = CType(Me._joinparameter.JoinConditions(ColName), JoinCondition)
             Else
-                JCon = New JoinCondition(ColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JCon = New JoinCondition(ColName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JCon)
             End If
             Return JCon

@@ -2255,7 +2255,7 @@ Public MustInherit Class _EmprestimoFunc
 				If _joinparameter.JoinConditions.ContainsKey(Reference) Then
 					ret__ = _joinparameter.JoinConditions(Reference)
 				Else
-					ret__ = new JoinCondition(Reference, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					ret__ = new JoinCondition(Reference, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(ret__)
 				End If
 

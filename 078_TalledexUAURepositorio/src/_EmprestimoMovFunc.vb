@@ -779,7 +779,7 @@ Public MustInherit Class _EmprestimoMovFunc
             If Me._joinparameter.JoinConditions.ContainsKey(fromdatabase) then
                 return 	Me._joinparameter.JoinConditions(fromdatabase)
             Else
-                Dim _joinCondition as    JoinCondition = New JoinCondition(fromdatabase, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim _joinCondition as    JoinCondition = New JoinCondition(fromdatabase, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_joinCondition)
                 Return _joinCondition
             End If

@@ -1145,7 +1145,7 @@ Public MustInherit Class _EntSaiEmpAplicDadosProcParam
                 jc = Me._joinparameter.JoinConditions(strcol)
             Else
                 ' A new condition is created only when no condition with this key exists yet.
-                jc = New JoinCondition(strcol, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(strcol, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

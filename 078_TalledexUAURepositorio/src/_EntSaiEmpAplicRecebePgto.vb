@@ -1284,7 +1284,7 @@ Public MustInherit Class _EntSaiEmpAplicRecebePgto
 
             If Not Me._joinparameter.JoinConditions.ContainsKey(key) Then
 
-                join = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(join)
 

@@ -870,7 +870,7 @@ Public MustInherit Class _Entrada
             Else
                 ' The table argument is Nothing here, unlike the per-column tear-offs, which
                 ' pass "Entrada".
-                condicao = New JoinCondition(strColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(strColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
 

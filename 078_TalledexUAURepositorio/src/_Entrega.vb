@@ -781,7 +781,7 @@ Public MustInherit Class _Entrega
             If (_joinparameter.JoinConditions.ContainsKey(colName)) Then
                 JoinCondition = _joinparameter.JoinConditions(colName)
             Else
-                JoinCondition = New JoinCondition(colName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition = New JoinCondition(colName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCondition)
             End If
             Return JoinCondition

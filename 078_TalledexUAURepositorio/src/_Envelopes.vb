@@ -1420,7 +1420,7 @@ Public MustInherit Class _Envelopes
           If _joinparameter.JoinConditions.ContainsKey(ParameterName)Then
                 JoinConditions = _joinparameter.JoinConditions(ParameterName)
           Else
-                JoinConditions = New JoinCondition(ParameterName, ColumnParameter, String.Empty, WhereParameter.Operand.None, false, nothing, nothing)
+                JoinConditions = New JoinCondition(ParameterName, ColumnParameter, String.Empty, Operand, false, nothing, nothing)
                 Me._joinparameter.AddJoinCondition(JoinConditions)
           End If
           Return JoinConditions

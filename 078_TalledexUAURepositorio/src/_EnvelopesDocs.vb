@@ -967,7 +967,7 @@ Public MustInherit Class _EnvelopesDocs
             If (Me._joinparameter.JoinConditions.ContainsKey(columnName)) Then
                 JCondition = Me._joinparameter.JoinConditions.Item(columnName)
             Else
-                JCondition = New JoinCondition(columnName, ColumnParameter)
+                JCondition = New JoinCondition(columnName, ColumnParameter, Nothing, Operand)
 
                 Me._joinparameter.AddJoinCondition(JCondition)
             End If

@@ -845,7 +845,7 @@ End Class
 			if Me._joinparameter.JoinConditions.ContainsKey(colName) Then
 				joinCond = Me._joinparameter.JoinConditions(colName)
 			Else
-				joinCond = New JoinCondition(colName, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				joinCond = New JoinCondition(colName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCond)
 			End If
 

@@ -1877,7 +1877,7 @@ Public MustInherit Class _Equipamento
             If _joinparameter.JoinConditions.ContainsKey(sqlColumn) Then
                 AddJoinCondition = _joinparameter.JoinConditions(sqlColumn)
             Else
-                AddJoinCondition = New JoinCondition(sqlColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                AddJoinCondition = New JoinCondition(sqlColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(AddJoinCondition)
             End If
         End Function

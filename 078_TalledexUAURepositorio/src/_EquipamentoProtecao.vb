@@ -1142,7 +1142,7 @@ Public MustInherit Class _EquipamentoProtecao
             If (Me._joinparameter.JoinConditions.ContainsKey(sFrom)) Then
                 jc = Me._joinparameter.JoinConditions.Item(sFrom)
             Else
-                jc = New JoinCondition(sFrom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(sFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

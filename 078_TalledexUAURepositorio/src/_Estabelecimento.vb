@@ -1110,7 +1110,7 @@ Public MustInherit Class _Estabelecimento
             If _joinparameter.JoinConditions.ContainsKey(left) Then
                 join = _joinparameter.JoinConditions(left)
             Else
-                join = New JoinCondition(left, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(left, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(join)
             End If

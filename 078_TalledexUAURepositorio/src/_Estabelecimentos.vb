@@ -1372,7 +1372,7 @@ Public MustInherit Class _Estabelecimentos
             If Me._joinparameter.JoinConditions.ContainsKey(colName) Then
                 join = Me._joinparameter.JoinConditions.Item(colName)
             Else
-                join = New JoinCondition(colName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(colName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

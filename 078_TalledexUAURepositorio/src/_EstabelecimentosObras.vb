@@ -696,7 +696,7 @@ Public MustInherit Class _EstabelecimentosObras
             If Me._joinparameter.JoinConditions.ContainsKey(FieldName) Then
                 Join = Me._joinparameter.JoinConditions(FieldName)
             Else
-                Join = New JoinCondition(FieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Join = New JoinCondition(FieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(Join)
             End If
 

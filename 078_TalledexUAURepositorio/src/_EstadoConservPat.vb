@@ -667,7 +667,7 @@ Public MustInherit Class _EstadoConservPat
             If (Me._joinparameter.JoinConditions.ContainsKey(tableColumn)) Then
                 joinCond = CType(Me._joinparameter.JoinConditions(tableColumn), JoinCondition)
             Else
-                joinCond = New JoinCondition(tableColumn, ColumnParameter)
+                joinCond = New JoinCondition(tableColumn, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 

@@ -1472,7 +1472,7 @@ Public Class JoinClause
 		If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 			Return Me._joinparameter.JoinConditions(key)
 		Else
-			Dim param As JoinCondition = New JoinCondition(key, ColumnParameter)
+			Dim param As JoinCondition = New JoinCondition(key, ColumnParameter, Nothing, Operand)
 			Me._joinparameter.AddJoinCondition(param)
 			Return param
 		End If

@@ -1231,7 +1231,7 @@ Public MustInherit Class _EstagioTerreno
             If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
                 jc = _joinparameter.JoinConditions.Item(FromColumnName)
             Else
-                jc = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(CType(jc, JoinCondition))
             End If
 

@@ -1720,7 +1720,7 @@ Public MustInherit Class _EstoqueTemp
 				
 			Else
 
-				JOC = New JoinCondition(strLeft, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JOC = New JoinCondition(strLeft, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JOC)
 
 			End If

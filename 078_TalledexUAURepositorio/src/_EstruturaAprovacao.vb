@@ -762,7 +762,7 @@ Public MustInherit Class _EstruturaAprovacao
       If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
         joinCond = Me._joinparameter.JoinConditions(columnName)
       Else
-        joinCond = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+        joinCond = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
         Me._joinparameter.AddJoinCondition(joinCond)
       End If
 

@@ -948,7 +948,7 @@ End Sub
 			If ( Me._joinparameter.JoinConditions.ContainsKey( column )) Then
 				result = _joinparameter.JoinConditions.Item(column)
 			Else
-				result = New JoinCondition( column, ColumnParameter, "", WhereParameter.Operand.EQUAL, false, Nothing, Nothing )
+				result = New JoinCondition( column, ColumnParameter, "", Operand, false, Nothing, Nothing )
 				Me._joinparameter.AddJoinCondition( result )
 			End If
 			return result

@@ -1051,7 +1051,7 @@ Public Class JoinClause
                If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                    join = _joinparameter.JoinConditions.Item(ColumnName)
                Else
-                   join = New JoinCondition(ColumnName, ColumnParameter)
+                   join = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
 
                    _joinparameter.AddJoinCondition(join)
                End If

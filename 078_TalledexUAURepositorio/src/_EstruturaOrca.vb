@@ -676,7 +676,7 @@ End Sub
 	If Me._joinparameter.JoinConditions.ContainsKey(ColumnNameFromOrigin) Then
 		Join = Me._joinparameter.JoinConditions.Item(ColumnNameFromOrigin)
 	Else
-			Join = New JoinCondition(ColumnNameFromOrigin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Join = New JoinCondition(ColumnNameFromOrigin, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		Me._joinparameter.AddJoinCondition(Join)
 	End If
 	Return Join

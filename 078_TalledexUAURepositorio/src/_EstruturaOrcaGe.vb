@@ -1046,7 +1046,7 @@ Public MustInherit Class _EstruturaOrcaGe
             If _joinparameter.JoinConditions.ContainsKey(tableAndColumn) Then
                 join = _joinparameter.JoinConditions(tableAndColumn)
             Else
-                join = New JoinCondition(tableAndColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(tableAndColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
 

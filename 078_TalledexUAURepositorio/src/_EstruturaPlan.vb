@@ -1566,7 +1566,7 @@ Public MustInherit Class _EstruturaPlan
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				condicao = _joinparameter.JoinConditions(key)
 			Else
-				condicao = New Talledex.UAU.DAL.JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condicao = New Talledex.UAU.DAL.JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condicao)
 			End If
 

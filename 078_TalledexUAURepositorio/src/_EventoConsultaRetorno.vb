@@ -1572,7 +1572,7 @@ Public MustInherit Class _EventoConsultaRetorno
 			If Me._joinparameter.JoinConditions.ContainsKey(JoinColumnName) Then
 				JC = Me._joinparameter.JoinConditions(JoinColumnName)
 			Else
-				JC = New JoinCondition(JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JC = New JoinCondition(JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JC)
 			End If
 			Return JC

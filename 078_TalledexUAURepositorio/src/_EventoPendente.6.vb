@@ -166,7 +166,7 @@ Partial Public MustInherit Class _EventoPendente
 				' this call does not replace the one it was built with.
 				join = _joinparameter.JoinConditions.Item(strKey)
 			Else
-				join = New JoinCondition(strKey, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				join = New JoinCondition(strKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 

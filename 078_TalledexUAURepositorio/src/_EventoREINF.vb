@@ -2280,7 +2280,7 @@ Public MustInherit Class _EventoREINF
 			If Me._joinparameter.JoinConditions.ContainsKey(TableColumn) Then
 				condition = Me._joinparameter.JoinConditions(TableColumn)
 			Else
-				condition = New JoinCondition(TableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(TableColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

@@ -852,7 +852,7 @@ Public MustInherit Class _EventoREINFRendimentosExternos
             If Me._joinparameter.JoinConditions.ContainsKey(nome) Then
                 jc = Me._joinparameter.JoinConditions(nome)
             Else
-                jc = New JoinCondition(nome, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(nome, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1210,7 +1210,7 @@ End Class
 		End if
 	
 		If ( Not Me._joinparameter.JoinConditions.ContainsKey(ColumnName) ) then
-			FromJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+			FromJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(FromJoinCondition)
 		Else
 			FromJoinCondition = Me._joinparameter.JoinConditions(ColumnName)

@@ -1427,7 +1427,7 @@ Public MustInherit Class _EventoTotalizador
             If (Me._joinparameter.JoinConditions.ContainsKey(fromColumn)) Then
                 jcondition = Me._joinparameter.JoinConditions(fromColumn)
             Else
-                jcondition = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcondition = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jcondition)
             End If
 

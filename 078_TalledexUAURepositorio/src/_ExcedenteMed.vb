@@ -487,7 +487,7 @@ Public Sub Item(ByVal Index As Integer)
             End If
 
             If Not Me._joinparameter.JoinConditions.ContainsKey(strKey) Then
-                jc =  New JoinCondition(strKey, ColumnParameter, "", WhereParameter.Operand.Equal, false, nothing, nothing)
+                jc =  New JoinCondition(strKey, ColumnParameter, "", Operand, false, nothing, nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             Else
                 jc = Me._joinparameter.JoinConditions(strKey)

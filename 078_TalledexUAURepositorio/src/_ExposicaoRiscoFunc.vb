@@ -1103,7 +1103,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Condition = _joinparameter.JoinConditions(ColumnName)
             Else
-                Condition = new JoinCondition(ColumnName, ColumnParameter,"", WhereParameter.Operand.Equal , false, Nothing, Nothing)
+                Condition = new JoinCondition(ColumnName, ColumnParameter,"", Operand , false, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Condition)
             End If
 

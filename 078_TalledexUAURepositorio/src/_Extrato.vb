@@ -952,7 +952,7 @@ Public MustInherit Class _Extrato
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				Return _joinparameter.JoinConditions(key)
 			End If
-			Dim where as JoinCondition = New JoinCondition(fromCol, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim where as JoinCondition = New JoinCondition(fromCol, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(where)
 			Return where
 		End Function

@@ -96,7 +96,7 @@ Partial Public MustInherit Class _ExtratoAuditoria
 			Else
 				' A new condition is registered before it is returned, so the next call with the
 				' same key takes the branch above instead of adding a second entry.
-				newCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				newCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(newCondition)
 			End If
 

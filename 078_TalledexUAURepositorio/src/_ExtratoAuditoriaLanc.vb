@@ -1686,7 +1686,7 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 			If _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
 				j = _joinparameter.JoinConditions(FromColumnName)
 			Else
-				j = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				j = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(j)
 			End If
 

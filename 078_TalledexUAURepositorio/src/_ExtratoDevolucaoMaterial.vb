@@ -1549,7 +1549,7 @@ Public MustInherit Class _ExtratoDevolucaoMaterial
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				Condition = _joinparameter.JoinConditions(ColumnName)
 			Else
-				Condition = New DAL.JoinCondition(ColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Condition = New DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			 _joinparameter.AddJoinCondition(Condition )
 			End If
 

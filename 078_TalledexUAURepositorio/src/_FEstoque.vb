@@ -1793,7 +1793,7 @@ Public MustInherit Class _FEstoque
             If Me._joinparameter.JoinConditions.ContainsKey(LeftResult) Then
                 result = Me._joinparameter.JoinConditions(LeftResult)
             Else
-                result = New JoinCondition(LeftResult, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(LeftResult, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(result)
             End If
 

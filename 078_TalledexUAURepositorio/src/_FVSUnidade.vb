@@ -1821,7 +1821,7 @@ Public MustInherit Class _FVSUnidade
 		If _joinparameter.JoinConditions.ContainsKey(myJoinConditionKey) Then
 			myJoinCondition = _joinparameter.JoinConditions(myJoinConditionKey)
 		Else
-			myJoinCondition = New JoinCondition(myJoinConditionKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			myJoinCondition = New JoinCondition(myJoinConditionKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(myJoinCondition)
 		End If
 

@@ -1181,7 +1181,7 @@ Public MustInherit Class _FVSUnidadeEstrutura
 				If _joinparameter.JoinConditions.ContainsKey(FromField) Then
 					JC = _joinparameter.JoinConditions(FromField)
 				Else
-					JC = New JoinCondition(FromField, ColumnParameter, "", WhereParameter.Operand.IGUAL, False, Nothing, Nothing)
+					JC = New JoinCondition(FromField, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(JC)
 				End If
 

@@ -857,8 +857,8 @@ Partial Public MustInherit Class _FaixaAprovDepartamento
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 joinCond = Me._joinparameter.JoinConditions.Item(key)
             Else
-                ' A new condition always starts with the equality operand.
-                joinCond = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A new condition starts with the given operand.
+                joinCond = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 

@@ -1121,7 +1121,7 @@ Public MustInherit Class _FaixaBoletoOffDetalhe
                 jc = Me._joinparameter.JoinConditions(sql)
 
             Else
-                jc = New Talledex.UAU.DAL.JoinCondition(sql, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New Talledex.UAU.DAL.JoinCondition(sql, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

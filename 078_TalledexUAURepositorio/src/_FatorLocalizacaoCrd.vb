@@ -958,7 +958,7 @@ Public MustInherit Class _FatorLocalizacaoCrd
             If _joinparameter.JoinConditions.ContainsKey(NomeColuna) Then 
                 j = _joinparameter.JoinConditions.Item(NomeColuna)
             Else
-                j = New JoinCondition(NomeColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(NomeColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
             End If
 

@@ -2834,7 +2834,7 @@ Public MustInherit Class _FechaApur
             Else
                 ' Unlike the TearOffJoinParameter properties, which pass "FechaApur", this new
                 ' condition is created with Nothing in the last argument.
-                joincondition = New JoinCondition(tableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New JoinCondition(tableColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
 

@@ -270,7 +270,7 @@ Partial Public MustInherit Class _Ferias
             If _joinparameter.JoinConditions.ContainsKey(column) Then
                 param = CType(_joinparameter.JoinConditions(column), JoinCondition)
             Else
-                param = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                param = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(param)
             End If
 

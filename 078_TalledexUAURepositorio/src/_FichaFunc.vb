@@ -850,7 +850,7 @@ Public MustInherit Class _FichaFunc
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 MyJoinCondition = _joinparameter.JoinConditions(ColumnName)
             Else
-                MyJoinCondition = New JoinCondition(ColumnName, ColumnParameter)
+                MyJoinCondition = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(MyJoinCondition)
             End If
 

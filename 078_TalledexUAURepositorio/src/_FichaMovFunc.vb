@@ -690,7 +690,7 @@ Public MustInherit Class _FichaMovFunc
                 condicao = _joinparameter.JoinConditions(structCondition)
             Else
                 condicao = New JoinCondition(structCondition, _
-                    ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                    ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(condicao)
             End If

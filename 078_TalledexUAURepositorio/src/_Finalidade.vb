@@ -815,7 +815,7 @@ Public MustInherit Class _Finalidade
                If Me._joinparameter.JoinConditions.ContainsKey(ParentColumnName) Then
                    condicao = Me._joinparameter.JoinConditions(ParentColumnName)
                Else
-                   condicao = New JoinCondition(ParentColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   condicao = New JoinCondition(ParentColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                    Me._joinparameter.AddJoinCondition(condicao)
                End If
 

@@ -1380,7 +1380,7 @@ Public MustInherit Class _FixaFunc
             If Me._joinparameter.JoinConditions.ContainsKey(FromJoinColumnName) Then
                 join = Me._joinparameter.JoinConditions(FromJoinColumnName)
             Else
-                join = New Talledex.UAU.DAL.JoinCondition(FromJoinColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New Talledex.UAU.DAL.JoinCondition(FromJoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

@@ -559,7 +559,7 @@ End Class
 			if Me._joinparameter.JoinConditions.ContainsKey(IFromTableColumn) then
 				cond = Me._joinparameter.JoinConditions(IFromTableColumn)
 			Else
-				cond = New JoinCondition(IFromTableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				cond = New JoinCondition(IFromTableColumn, ColumnParameter, "", Operand, false, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(cond)
 			End If
 

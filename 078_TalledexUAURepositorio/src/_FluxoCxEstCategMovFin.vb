@@ -728,7 +728,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
             If Me._joinparameter.JoinConditions.ContainsKey(fromColumn) Then
                 join = Me._joinparameter.JoinConditions(fromColumn)
             Else
-                join = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

@@ -1128,7 +1128,7 @@ Public MustInherit Class _FluxoCxEstViabilidade
 			If _joinparameter.JoinConditions.ContainsKey(aliasJoin) Then 
 				condition = _joinparameter.JoinConditions(aliasJoin)
 			Else
-				condition = new JoinCondition(aliasJoin, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				condition = new JoinCondition(aliasJoin, ColumnParameter, "", Operand, false, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

@@ -524,7 +524,7 @@ Public MustInherit Class _FluxoCxLayout
             If Me._joinparameter.JoinConditions.ContainsKey(whereString) Then
                 JC = Me._joinparameter.JoinConditions(whereString)
             Else
-                JC = New JoinCondition(whereString, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JC = New JoinCondition(whereString, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JC)
             End If
 

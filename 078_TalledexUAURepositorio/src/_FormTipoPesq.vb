@@ -388,7 +388,7 @@ End Class
 				Return Me._joinparameter.JoinConditions(ColumnName)
 			End If
 			
-			Dim _jParameter As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim _jParameter As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(_jParameter)
 			
 			Return _jParameter

@@ -1030,7 +1030,7 @@ Inherits SqlClientEntity
 			If Me._joinparameter.JoinConditions.ContainsKey(Key) Then
 				where = Me._joinparameter.JoinConditions(Key)
 			Else
-				where = new JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+				where = new JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 			Return where

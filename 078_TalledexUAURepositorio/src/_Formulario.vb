@@ -726,7 +726,7 @@ cmd.CommandText = String.Format( "INSERT INTO [{0}] ({1}) VALUES ({2})  ", Me.Qu
 				If (Me._joinparameter.JoinConditions.ContainsKey(Column)) Then
 					joinco = Me._joinparameter.JoinConditions(Column)
 				Else
-					joinco = new DAL.JoinCondition(Column, ColumnParameter, "", DAL.WhereParameter.Operand.equal,false,nothing, nothing)
+					joinco = new DAL.JoinCondition(Column, ColumnParameter, "", Operand,false,nothing, nothing)
 					Me._joinparameter.AddJoinCondition( joinco )
 				End If
 

@@ -668,7 +668,7 @@ Public MustInherit Class _FormularioEstrutCons
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 join = Me._joinparameter.JoinConditions(key)
             Else
-                join = New Talledex.UAU.DAL.JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New Talledex.UAU.DAL.JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
             Return join

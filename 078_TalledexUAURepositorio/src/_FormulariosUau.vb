@@ -555,7 +555,7 @@ Public MustInherit Class _FormulariosUau
 		    End If
 
 		    If Not Me._joinparameter.JoinConditions.ContainsKey(FromColumnNameInclusive) Then
-   					column = New JoinCondition(FromColumnNameInclusive, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+   					column = New JoinCondition(FromColumnNameInclusive, ColumnParameter, "", Operand, False, Nothing, Nothing)
    					Me._joinparameter.AddJoinCondition(column)
 			Else
 				column = Me._joinparameter.JoinConditions(FromColumnNameInclusive)

@@ -781,7 +781,7 @@ Public MustInherit Class _FornecContratoHist
 			End If
 
 			If Not _joinparameter.JoinConditions.ContainsKey(joinAlias) Then
-				jc = New JoinCondition(joinAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(joinAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			Else
 				jc = _joinparameter.JoinConditions(joinAlias)

@@ -1400,7 +1400,7 @@ End Class
       If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
         clause = _joinparameter.JoinConditions(ColumnName)
       Else
-        clause = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+        clause = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
         _joinparameter.AddJoinCondition(clause)
       End If
 

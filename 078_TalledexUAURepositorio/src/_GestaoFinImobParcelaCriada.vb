@@ -1069,7 +1069,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriada
             If Me._joinparameter.JoinConditions.ContainsKey(columnname) Then
                 jc = Me._joinparameter.JoinConditions(columnname)
             Else
-                jc = New JoinCondition(columnname, [ColumnParameter])
+                jc = New JoinCondition(columnname, [ColumnParameter], Nothing, [Operand])
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

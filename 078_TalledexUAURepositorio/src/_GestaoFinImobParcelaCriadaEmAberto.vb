@@ -1856,7 +1856,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 joinCondition = _joinparameter.JoinConditions(columnName)
             Else
-                joinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
             End If
 

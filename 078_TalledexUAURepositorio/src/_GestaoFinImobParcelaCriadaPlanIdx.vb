@@ -531,7 +531,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaPlanIdx
             If Me._joinparameter.JoinConditions.ContainsKey(fromTable) Then
                 jc = Me._joinparameter.JoinConditions(fromTable)
             Else
-                jc = New JoinCondition(fromTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1782,7 +1782,7 @@ Public MustInherit Class _GestaoFinImobParcelaRecebida
 			If (Me._joinparameter.JoinConditions.ContainsKey(Key)) Then
 				JCondition = Me._joinparameter.JoinConditions(Key)
 			Else
-				JCondition = new JoinCondition(Key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				JCondition = new JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JCondition)
 			End If
 

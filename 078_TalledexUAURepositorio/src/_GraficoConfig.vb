@@ -1242,7 +1242,7 @@ Public MustInherit Class _GraficoConfig
 		End Sub
 
 		''' <summary>
-		''' Este método adiciona uma condição com um operador "=" 
+		''' Este método adiciona uma condição com o operador informado (padrão "=") 
 		''' </summary>
 		''' <param name="FromJoinClause">The JoinClause object that is 'on the left side of the join'. If null, the 'parent' is inferred.</param>
 		''' <param name="ColumnParameter">The parameter that should be used for the join.</param>
@@ -1263,7 +1263,7 @@ Public MustInherit Class _GraficoConfig
 			If _joinparameter.JoinConditions.ContainsKey(columnOfJoinedModel) Then
 				Return _joinparameter.JoinConditions(columnOfJoinedModel)
 			Else
-				Dim where As JoinCondition = New JoinCondition(columnOfJoinedModel, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim where As JoinCondition = New JoinCondition(columnOfJoinedModel, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 				Return where
 			End If

@@ -1459,7 +1459,7 @@ Partial Public MustInherit Class _GraficoParametro
             Else
                 ' Conditions created here pass Nothing as the last argument, where the tear-off
                 ' passes "GraficoParametro".
-                jc = New JoinCondition(OriginColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(OriginColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 	

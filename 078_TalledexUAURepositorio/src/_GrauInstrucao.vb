@@ -485,7 +485,7 @@ Public MustInherit Class _GrauInstrucao
             If Me._joinparameter.JoinConditions.ContainsKey(fromClause) then
                 jc = Me._joinparameter.JoinConditions(fromClause)
             Else
-                jc = New JoinCondition(fromClause ,ColumnParameter,"",Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromClause ,ColumnParameter,"",Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End if
 

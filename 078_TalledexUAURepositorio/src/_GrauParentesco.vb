@@ -713,7 +713,7 @@ Public MustInherit Class _GrauParentesco
 			If Me._joinparameter.JoinConditions.ContainsKey(strColName) Then
 				joinc = Me._joinparameter.JoinConditions(strColName)
 			Else
-				joinc = New JoinCondition(strColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinc = New JoinCondition(strColName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinc)
 			End If
 			Return joinc

@@ -1009,7 +1009,7 @@ Public MustInherit Class _GrpProg
 			If _joinparameter.JoinConditions.ContainsKey(SourceColumn) Then
 				Return _joinparameter.JoinConditions(SourceColumn)
 			Else
-				Dim jc As JoinCondition = New JoinCondition(SourceColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim jc As JoinCondition = New JoinCondition(SourceColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 				Return jc
 			End If

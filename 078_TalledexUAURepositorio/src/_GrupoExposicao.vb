@@ -1021,7 +1021,7 @@ Public MustInherit Class _GrupoExposicao
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 retorno = Me._joinparameter.JoinConditions(columnName)
             Else
-                retorno = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                retorno = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(retorno)
             End If
 

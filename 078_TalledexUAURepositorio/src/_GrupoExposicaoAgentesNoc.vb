@@ -3075,7 +3075,7 @@ Public MustInherit Class _GrupoExposicaoAgentesNoc
             If _joinparameter.JoinConditions.ContainsKey( strParam ) Then
                 where = _joinparameter.JoinConditions(strParam)
             Else
-                where = New JoinCondition( strParam, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing )
+                where = New JoinCondition( strParam, ColumnParameter, "", Operand, False, Nothing, Nothing )
                 _joinparameter.AddJoinCondition( where )
             End If
                                 

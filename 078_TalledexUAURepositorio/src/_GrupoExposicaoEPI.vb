@@ -986,7 +986,7 @@ Public Class JoinClause
 				If Me._joinparameter.JoinConditions.ContainsKey(JoinColumnNameBuilder) = True Then
 					jc = Me._joinparameter.JoinConditions.Item(JoinColumnNameBuilder)
 				Else
-					jc = New JoinCondition(JoinColumnNameBuilder, ColumnParameter,"",WhereParameter.Operand.Equal,false,Nothing,Nothing)
+					jc = New JoinCondition(JoinColumnNameBuilder, ColumnParameter,"",Operand,false,Nothing,Nothing)
 					Me._joinparameter.AddJoinCondition(jc)
 				End If
 			Return jc

@@ -744,7 +744,7 @@ Public MustInherit Class _GrupoPatrimonio
             If Me._joinparameter.JoinConditions.ContainsKey(myFromColumnName) Then
                 where = Me._joinparameter.JoinConditions(myFromColumnName)
             Else
-                where = New JoinCondition(myFromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(myFromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
 

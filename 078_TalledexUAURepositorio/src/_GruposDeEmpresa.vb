@@ -1018,7 +1018,7 @@ Public Overridable Property Codigo_cger As String
             If _joinparameter.JoinConditions.ContainsKey(strName) Then
                 JOn = _joinparameter.JoinConditions(strName)
             Else
-                JOn =  New Talledex.UAU.DAL.JoinCondition(strName, ColumnParameter)
+                JOn =  New Talledex.UAU.DAL.JoinCondition(strName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(JOn)
             End If
 

@@ -361,7 +361,7 @@ Public MustInherit Class _GruposDeUsuario
             If Me._joinparameter.JoinConditions.ContainsKey(ResultColumnName) Then
                 joinCond = Me._joinparameter.JoinConditions(ResultColumnName)
             Else
-                joinCond = New JoinCondition(ResultColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCond = New JoinCondition(ResultColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 

@@ -1256,7 +1256,7 @@ Public MustInherit Class _HistAlcada
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jcond = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                jcond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jcond)
             End If
 

@@ -1226,7 +1226,7 @@ Public MustInherit Class _HistFechaFiscal
 			If _joinparameter.JoinConditions.ContainsKey(columnJoinCondition) Then
 				_addjoincondition = _joinparameter.JoinConditions(columnJoinCondition)
 			Else
-				_addjoincondition = New JoinCondition(columnJoinCondition, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_addjoincondition = New JoinCondition(columnJoinCondition, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(_addjoincondition)
 			End If
 			

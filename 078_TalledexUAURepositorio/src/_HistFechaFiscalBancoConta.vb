@@ -1358,7 +1358,7 @@ End Property
             If (Me._joinparameter.JoinConditions.ContainsKey(leftColumn)) Then
                 jc = Me._joinparameter.JoinConditions(leftColumn)
             Else
-                jc = New JoinCondition(leftColumn, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(leftColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

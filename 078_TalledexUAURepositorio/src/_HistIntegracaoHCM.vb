@@ -1004,7 +1004,7 @@ Protected Overrides Function GetInsertCommand() As UAUADODB.Command
             If Me._joinparameter.JoinConditions.ContainsKey(Key) Then
                 jc = Me._joinparameter.JoinConditions(Key)
             Else
-                jc = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

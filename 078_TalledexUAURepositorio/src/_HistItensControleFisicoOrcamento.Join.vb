@@ -356,7 +356,7 @@ Partial Public MustInherit Class _HistItensControleFisicoOrcamento
             Else
                 ' This condition gets no table name, unlike the tear-off ones. Any
                 ' qualification comes only from the alias text in ColumnName.
-                joinCond = New JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCond = New JoinCondition(ColumnName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCond)
             End If
 

@@ -1207,7 +1207,7 @@ Public MustInherit Class _HistJustExtrapolamentoLFF
                 Return sqlWhereJoin
             End If
 
-            sqlWhereJoin = New DAL.JoinCondition(CompleteColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            sqlWhereJoin = New DAL.JoinCondition(CompleteColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(sqlWhereJoin)
             Return sqlWhereJoin
         End Function

@@ -2504,7 +2504,7 @@ Public MustInherit Class _HistLicencaFunc
         End Sub
 
         ''' <summary>
-        ''' Adds or reuses an equality condition between a column and a column of another join, or
+        ''' Adds or reuses a condition between a column and a column of another join, or
         ''' of this table when no join is given.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 
@@ -2524,7 +2524,7 @@ Public MustInherit Class _HistLicencaFunc
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jc = _joinparameter.JoinConditions(ColumnName)
             Else
-                jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

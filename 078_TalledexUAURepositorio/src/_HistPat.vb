@@ -1635,7 +1635,7 @@ Public MustInherit Class _HistPat
                     ' ColumnParameter.
                     If(Not _joinparameter.JoinConditions.ContainsKey(CompleteColumnName)) Then
                         'Cria objeto JoinCondition se não existir
-                        jc = New JoinCondition(CompleteColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                        jc = New JoinCondition(CompleteColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                         _joinparameter.AddJoinCondition(jc)
                     Else
                         'Recupera objeto JoinCondition se já criado para esta coluna (NAO EH POSSIVEL CRIAR OUTRA JOINCONDITION PARA A MESMA COLUNA)

@@ -567,7 +567,7 @@ Inherits SqlClientEntity
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Condition = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                Condition = New JoinCondition(ColumnName, ColumnParameter)
+                Condition = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(Condition)
             End If
 

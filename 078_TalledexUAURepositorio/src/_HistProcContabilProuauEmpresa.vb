@@ -536,7 +536,7 @@ End Class
             If _joinparameter.JoinConditions.ContainsKey(strFromTable) Then
                 Return (_joinparameter.JoinConditions.Item(strFromTable))
             Else
-                Dim objJoinCondition As New JoinCondition(strFromTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim objJoinCondition As New JoinCondition(strFromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objJoinCondition)
                 Return objJoinCondition
             End If

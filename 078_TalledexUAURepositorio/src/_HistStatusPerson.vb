@@ -860,7 +860,7 @@ Public MustInherit Class _HistStatusPerson
         If _joinparameter.JoinConditions.ContainsKey( fromColumn ) Then
             Return _joinparameter.JoinConditions(fromColumn)
         Else
-            Dim w As JoinCondition = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim w As JoinCondition = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(w)
             Return w
         End If

@@ -1370,7 +1370,7 @@ Public MustInherit Class _HistoricoAtualizacoes
             ' holds one condition.
             If Not Me._joinparameter.JoinConditions.ContainsKey(FromAlias) Then
 
-                jCondition = New JoinCondition(FromAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jCondition = New JoinCondition(FromAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jCondition)
 
             Else

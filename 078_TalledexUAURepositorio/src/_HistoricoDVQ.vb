@@ -1407,7 +1407,7 @@ Public MustInherit Class _HistoricoDVQ
                If _joinparameter.JoinConditions.ContainsKey(strFromParameter) Then
                    join = _joinparameter.JoinConditions.Item(strFromParameter)
                Else
-                   join = New JoinCondition(strFromParameter, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   join = New JoinCondition(strFromParameter, ColumnParameter, "", Operand, False, Nothing, Nothing)
                    _joinparameter.AddJoinCondition(join)
                End If
 

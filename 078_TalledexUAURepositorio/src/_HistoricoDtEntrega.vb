@@ -1878,7 +1878,7 @@ Public MustInherit Class _HistoricoDtEntrega
             If Me._joinparameter.JoinConditions.ContainsKey(Column) Then
                 J = Me._joinparameter.JoinConditions(Column)
             Else
-                J = New JoinCondition(Column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                J = New JoinCondition(Column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(J)
             End If
 

@@ -1605,7 +1605,7 @@ Public Class JoinClause
    	If _joinparameter.JoinConditions.ContainsKey(JoinConditionName) Then
    		jc = _joinparameter.JoinConditions.Item(JoinConditionName)
    	Else
-   		jc = New JoinCondition(JoinConditionName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+   		jc = New JoinCondition(JoinConditionName, ColumnParameter, "", Operand, False, Nothing, Nothing)
    		_joinparameter.AddJoinCondition(jc)
    	End If
 	Return jc           

@@ -1608,8 +1608,8 @@ Public MustInherit Class _HistoricoEntrega
                 OldJoin = _joinparameter.JoinConditions(Key)
                 _JoinCondition = OldJoin
             Else
-                ' New conditions are always created with the Equal operand and an empty value.
-                _JoinCondition = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions are created with the given operand and an empty value.
+                _JoinCondition = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(_JoinCondition)
             End If
 

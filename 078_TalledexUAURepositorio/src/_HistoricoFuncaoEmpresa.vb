@@ -1474,7 +1474,7 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
             If (_joinparameter.JoinConditions.ContainsKey(OnColumnName)) Then
                 JoinCon = _joinparameter.JoinConditions(OnColumnName)
             Else
-                JoinCon = New JoinCondition(OnColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCon = New JoinCondition(OnColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCon)
             End If
 

@@ -1142,7 +1142,7 @@ Public MustInherit Class _HistoricoPadrao
         End Sub
 
         ''' <summary>
-        ''' The condition is always created with the Equal operand.
+        ''' The condition is created with the given operand, Equal by default.
         ''' </summary>
         Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
                 Dim joinCondition As JoinCondition, key As String
@@ -1161,7 +1161,7 @@ Public MustInherit Class _HistoricoPadrao
                 If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                     joinCondition = Me._joinparameter.JoinConditions.Item(key)
                 Else
-                    joinCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                    joinCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                     Me._joinparameter.AddJoinCondition(joinCondition)
                 End If
             Return joinCondition

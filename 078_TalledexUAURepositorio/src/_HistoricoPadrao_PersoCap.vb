@@ -1341,7 +1341,7 @@ Public MustInherit Class _HistoricoPadrao_PersoCap
             If Me._joinparameter.JoinConditions.ContainsKey(from) Then
                 JoinCond = Me._joinparameter.JoinConditions.Item(from)
             Else
-                JoinCond = New JoinCondition(from, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(from, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCond)
             End If
             Return JoinCond

@@ -1256,8 +1256,8 @@ Public MustInherit Class _HistoricoPrecoOrcamento
             If Me._joinparameter.JoinConditions.ContainsKey(name) Then
                 Return Me._joinparameter.JoinConditions(name)
             Else
-                ' The condition is created with Equal as its operand.
-                Dim where As JoinCondition = New JoinCondition(name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' The condition is created with the given operand.
+                Dim where As JoinCondition = New JoinCondition(name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
                 Return where
             End If

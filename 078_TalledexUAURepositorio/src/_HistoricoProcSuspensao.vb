@@ -737,7 +737,7 @@ Public MustInherit Class _HistoricoProcSuspensao
 			' Conditions are keyed by the left column text. A repeated call with the same
 			' column returns the existing condition instead of adding a second one.
 			If Not Me._joinparameter.JoinConditions.ContainsKey(i_leftColumnName) Then
-				i_joinCondition = New JoinCondition(i_leftColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				i_joinCondition = New JoinCondition(i_leftColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(i_joinCondition)
 			Else
 				i_joinCondition = Me._joinparameter.JoinConditions.item(i_leftColumnName)

@@ -420,7 +420,7 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
         ''' Returns the join condition for one column of this table, keyed by the text of the column
         ''' on the other side of the join. A second call that produces the same source text returns
         ''' the first condition as it stands, so the ColumnParameter of the later call is not
-        ''' applied to it. Every condition created here starts with the Equal operand.
+        ''' applied to it. Every condition created here starts with the given operand.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition
             Dim JoinCond As Talledex.UAU.DAL.JoinCondition
@@ -445,7 +445,7 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
             If Me._joinparameter.JoinConditions.ContainsKey(FromColumn) Then
                 JoinCond = Me._joinparameter.JoinConditions(FromColumn)
             Else
-                JoinCond = New Talledex.UAU.DAL.JoinCondition(FromColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New Talledex.UAU.DAL.JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCond)
             End If
 

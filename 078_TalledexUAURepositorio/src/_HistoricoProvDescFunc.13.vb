@@ -356,7 +356,7 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
             If _joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
                 joincondition = _joinparameter.JoinConditions(_ColumnName)
             Else
-                joincondition = New Talledex.UAU.DAL.JoinCondition(_ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal,
+                joincondition = New Talledex.UAU.DAL.JoinCondition(_ColumnName, ColumnParameter, "", Operand,
                 False, Nothing, Nothing)
                 ' The lookup above only finds this condition again if
                 ' _joinparameter.AddJoinCondition stores it in JoinConditions under the first

@@ -736,7 +736,7 @@ Public MustInherit Class _HistoricoRotinasMntBD
 			If Me._joinparameter.JoinConditions.ContainsKey(canonicalColumnName) Then
 				Return Me._joinparameter.JoinConditions(canonicalColumnName)
 			Else
-				Dim condicao As New JoinCondition( canonicalColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing )
+				Dim condicao As New JoinCondition( canonicalColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing )
 				Me._joinparameter.AddJoinCondition( condicao )
 				Return condicao
 			End If

@@ -589,7 +589,7 @@ Public MustInherit Class _HorarioSemanaFixa
             If _joinparameter.JoinConditions.ContainsKey(strUniqueJoinCondition) Then
                 JC = _joinparameter.JoinConditions(strUniqueJoinCondition)
             Else
-                JC = New JoinCondition(strUniqueJoinCondition, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JC = New JoinCondition(strUniqueJoinCondition, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JC)
             End If
             Return JC

@@ -1007,7 +1007,7 @@ End If
 If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 	condition = Me._joinparameter.JoinConditions(key)
 Else
-	condition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	condition = New JoinCondition(key, ColumnParameter, "", [Operand], False, Nothing, Nothing)
 	Me._joinparameter.AddJoinCondition(condition)
 End If
 

@@ -718,7 +718,7 @@ Public MustInherit Class _InadimpEtapaGeralObs
                 Return _joinparameter.JoinConditions(ColumnFullName)
             Else
 
-                Dim jCondition As JoinCondition = New JoinCondition(ColumnFullName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.EQUAL, False, Nothing, nothing)
+                Dim jCondition As JoinCondition = New JoinCondition(ColumnFullName, ColumnParameter, "", Operand, False, Nothing, nothing)
                 _joinparameter.AddJoinCondition(jCondition)
 
                 return jCondition

@@ -1971,7 +1971,7 @@ Public MustInherit Class _Indices
                 jc = New JoinCondition(ColumnName, _
                                         ColumnParameter, _
                                         "", _
-                                        WhereParameter.Operand.Equal, _
+                                        Operand, _
                                         False, _
                                         Nothing, _
                                         Nothing)

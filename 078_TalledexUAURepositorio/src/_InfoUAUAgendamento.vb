@@ -1768,7 +1768,7 @@ Public MustInherit Class _InfoUAUAgendamento
             If Me._joinparameter.JoinConditions.ContainsKey(strColumnName) Then
                 cond = Me._joinparameter.JoinConditions(strColumnName)
             Else
-                cond = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                cond = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(cond)
             End If
             Return cond

@@ -1531,7 +1531,7 @@ Public MustInherit Class _InfoUAUEmail
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				joincondition = Me._joinparameter.JoinConditions.Item(columnName)
 			Else
-				joincondition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joincondition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joincondition)
 			End If
 

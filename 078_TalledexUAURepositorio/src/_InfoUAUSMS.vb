@@ -638,7 +638,7 @@ Public MustInherit Class _InfoUAUSMS
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				join = _joinparameter.JoinConditions(key)
 			Else
-				join = New UAU.DAL.JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New UAU.DAL.JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 

@@ -1464,7 +1464,7 @@ Public MustInherit Class _InfoUAUSmtp
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				JoinCondition = _joinparameter.JoinConditions(ColumnName)
 			Else
-				JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JoinCondition)
 			End If
 			

@@ -891,7 +891,7 @@ Public MustInherit Class _InfoUAUTabDadosEmail : Inherits SqlClientEntity
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 condition = Me._joinparameter.JoinConditions(key)
             Else
-                Condition = New JoinCondition(key, ColumnParameter,"",WhereParameter.Operand.Equal,False,nothing,nothing)
+                Condition = New JoinCondition(key, ColumnParameter,"",Operand,False,nothing,nothing)
                 Me._joinparameter.AddJoinCondition(Condition)
                 
             End If

@@ -2150,7 +2150,7 @@ Public MustInherit Class _InfoUAUconfiguracoes
 
                 joinCondition = _joinparameter.JoinConditions(columnFullExpression)
             Else
-                joinCondition = New JoinCondition(columnFullExpression, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(columnFullExpression, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
 
             End If

@@ -644,7 +644,7 @@ End Sub
                            result = Me._joinparameter.JoinConditions(NewParmeter)
                        Else
                            result = New JoinCondition(NewParmeter, ColumnParameter, "", _
-                               WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                               Operand, False, Nothing, Nothing)
                            Me._joinparameter.AddJoinCondition(result)
                        End If
                        Return result

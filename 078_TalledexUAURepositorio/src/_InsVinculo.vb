@@ -1724,7 +1724,7 @@ Public MustInherit Class _InsVinculo
                 Return Me._joinparameter.JoinConditions(joinColumn)
             End If
 
-            Dim condition As JoinCondition = New JoinCondition(joinColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim condition As JoinCondition = New JoinCondition(joinColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(condition)
 
             return condition

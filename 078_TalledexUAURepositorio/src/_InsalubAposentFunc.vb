@@ -916,7 +916,7 @@ Public MustInherit Class _InsalubAposentFunc
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				oper = Me._joinparameter.JoinConditions(columnName)
 			Else
-				oper = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				oper = new JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(oper)
 			End If
 			Return oper

@@ -1216,11 +1216,11 @@ End Class
                 
             Dim jcd As JoinCondition
             ' An existing condition with the same column name is returned instead of adding a
-            ' second one. A new condition is always created with Equal.
+            ' second one. A new condition is created with the given operand.
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 jcd = Me._joinparameter.JoinConditions(columnName)
             Else
-                jcd = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcd = new JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jcd)
             End If
             Return jcd

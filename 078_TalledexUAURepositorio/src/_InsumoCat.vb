@@ -778,7 +778,7 @@ Partial Public MustInherit Class _InsumoCat
 			If _joinparameter.JoinConditions.ContainsKey(strEntityColumn) Then
 				retConditio = _joinparameter.JoinConditions(strEntityColumn)
 			Else
-				retConditio = New Talledex.UAU.DAL.JoinCondition(strEntityColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				retConditio = New Talledex.UAU.DAL.JoinCondition(strEntityColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(retConditio)
 			End If
 			Return retConditio

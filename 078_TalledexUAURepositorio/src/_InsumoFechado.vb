@@ -1396,7 +1396,7 @@ Public MustInherit Class _InsumoFechado
         End Sub
         ''' <summary>
         ''' Returns the existing condition for the key when there is one, otherwise registers a
-        ''' new Equal condition.
+        ''' new condition with the given operand.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim JCond As JoinCondition
@@ -1415,7 +1415,7 @@ Public MustInherit Class _InsumoFechado
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 JCond = Me._joinparameter.JoinConditions(key)
             Else
-                JCond = new JoinCondition(key, ColumnParameter , "", WhereParameter.Operand.Equal, False, Nothing,Nothing)
+                JCond = new JoinCondition(key, ColumnParameter , "", Operand, False, Nothing,Nothing)
                 Me._joinparameter.AddJoinCondition(JCond)
             End If
             Return JCond

@@ -797,7 +797,7 @@ Public MustInherit Class _InsumoMes
 			If _joinparameter.JoinConditions.ContainsKey(cName) Then
 				jc = _joinparameter.JoinConditions(cName)
 			Else
-				jc = New JoinCondition(cName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(cName, ColumnParameter, "", [Operand], False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

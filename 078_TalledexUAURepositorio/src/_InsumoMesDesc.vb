@@ -1705,7 +1705,7 @@ Public MustInherit Class _InsumoMesDesc
 			If Me._joinparameter.JoinConditions.ContainsKey(keyName) Then 
 				jc = Me._joinparameter.JoinConditions(keyName)
 			Else
-				jc = New JoinCondition(keyName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(keyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc

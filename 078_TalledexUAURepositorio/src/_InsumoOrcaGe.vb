@@ -1249,7 +1249,7 @@ End Class
 				Return Me._joinparameter.JoinConditions.Item(internalColumnName)
 			End If
 
-			join = New JoinCondition(internalColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			join = New JoinCondition(internalColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
 			Me._joinparameter.AddJoinCondition(join)
 			Return join

@@ -85,7 +85,7 @@ Partial Public MustInherit Class _InsumosGeral
 				If Me._joinparameter.JoinConditions.ContainsKey(fromClause) Then
 					Return Me._joinparameter.JoinConditions(fromClause)
 				Else
-					Dim clause As JoinCondition = New JoinCondition(fromClause, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+					Dim clause As JoinCondition = New JoinCondition(fromClause, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					' Registering the condition in the shared JoinParameter lets later lookups by
 					' the same key, from here or from the TearOff, return this instance.
 					Me._joinparameter.AddJoinCondition(clause)

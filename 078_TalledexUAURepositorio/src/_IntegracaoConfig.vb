@@ -499,7 +499,7 @@ Public MustInherit Class _IntegracaoConfig
 		If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			objJoinConditionRef = Me._joinparameter.JoinConditions(ColumnName)
 		Else
-			objJoinConditionRef = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			objJoinConditionRef = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(objJoinConditionRef)
 		End If
 

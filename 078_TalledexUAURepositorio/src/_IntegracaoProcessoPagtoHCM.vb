@@ -2109,7 +2109,7 @@ Public MustInherit Class _IntegracaoProcessoPagtoHCM
             End If
 
             If Not Me._joinparameter.JoinConditions.ContainsKey(FromJoinedColumnName) Then
-                JParam = New Talledex.UAU.DAL.JoinCondition(FromJoinedColumnName, ColumnParameter)
+                JParam = New Talledex.UAU.DAL.JoinCondition(FromJoinedColumnName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(JParam)
             Else
                 JParam = Me._joinparameter.JoinConditions(FromJoinedColumnName)

@@ -1330,7 +1330,7 @@ End Sub
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 join = _joinparameter.JoinConditions(key)
             Else
-                join = New JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing) 
+                join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing) 
                 _joinparameter.AddJoinCondition(join)           
             End If
             Return join

@@ -859,7 +859,7 @@ Public MustInherit Class _IntermediarioDigitalCob
 			If _joinparameter.JoinConditions.ContainsKey(FieldName) Then
 				joincondition = _joinparameter.JoinConditions(FieldName)
 			Else
-				joincondition = New JoinCondition(FieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joincondition = New JoinCondition(FieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joincondition)
 			End If
 

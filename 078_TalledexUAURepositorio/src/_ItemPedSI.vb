@@ -1478,7 +1478,7 @@ End Function
 			If Me._joinparameter.JoinConditions.ContainsKey(p_ColumnName) Then
 				wparam = Me._joinparameter.JoinConditions(p_ColumnName)
 			Else
-				wparam = New JoinCondition(p_ColumnName, ColumnParameter, "")
+				wparam = New JoinCondition(p_ColumnName, ColumnParameter, "", Operand)
 				Me._joinparameter.AddJoinCondition(wparam)
 			End If
 			Return wparam

@@ -1806,7 +1806,7 @@ Public MustInherit Class _ItemProcSI
             If _joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
                 FromColumn = _joinparameter.JoinConditions.Item(fromColumnName)
             Else
-                FromColumn = New JoinCondition(fromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                FromColumn = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(FromColumn)
             End If
 

@@ -1962,7 +1962,7 @@ Public MustInherit Class _ItemProcSIEstornoCusto
 			If _joinparameter.JoinConditions.ContainsKey(strSourceColumn) Then
 				objJoinCondition = _joinparameter.JoinConditions.Item(strSourceColumn)
 			Else
-				objJoinCondition = New JoinCondition(strSourceColumn, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				objJoinCondition = New JoinCondition(strSourceColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(objJoinCondition)
 			End If
 			Return objJoinCondition

@@ -1333,7 +1333,7 @@ Public MustInherit Class _ItensContOrcamento
             If Me._joinparameter.JoinConditions.ContainsKey(ColumName) Then
                 joinCondition = Me._joinparameter.JoinConditions(ColumName)
             Else
-                joinCondition = New JoinCondition(ColumName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(ColumName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
             End If
             Return joinCondition

@@ -1674,7 +1674,7 @@ Public MustInherit Class _ItensContSi
 
             Else
 
-                aux = New JoinCondition(aux_Coluna, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                aux = New JoinCondition(aux_Coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' Registering the new condition under its key lets later calls with the same key
                 ' find and reuse it.
                 Me._joinparameter.AddJoinCondition(aux)

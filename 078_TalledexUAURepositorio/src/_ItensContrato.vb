@@ -1560,7 +1560,7 @@ Inherits SqlClientEntity
 		If Me._joinparameter.JoinConditions.ContainsKey(columName) Then
 			join = Me._joinparameter.JoinConditions(columName)
 		Else
-			join = New JoinCondition(columName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			join = New JoinCondition(columName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(join)
 		End If
 

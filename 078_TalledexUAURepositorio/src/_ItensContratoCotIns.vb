@@ -1022,7 +1022,7 @@ Public MustInherit Class _ItensContratoCotIns
 			If _joinparameter.JoinConditions.ContainsKey(column) Then 
 				jc = _joinparameter.JoinConditions(column)
 			Else
-				jc = New JoinCondition(column, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -1090,7 +1090,7 @@ Public MustInherit Class _ItensContratoVinculo
             If (Me._joinparameter.JoinConditions.ContainsKey(Columnname)) Then
                 joincond = Me._joinparameter.JoinConditions(Columnname)
             Else
-                joincond = New JoinCondition(Columnname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincond = New JoinCondition(Columnname, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincond)
             End If
 

@@ -1771,7 +1771,7 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 				Return Me._joinparameter.JoinConditions(c)
 			End If
 
-			jp = New JoinCondition(c, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			jp = New JoinCondition(c, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(jp)
 
 			Return jp

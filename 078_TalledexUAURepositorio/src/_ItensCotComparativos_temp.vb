@@ -1420,7 +1420,7 @@ Public MustInherit Class _ItensCotComparativos_temp
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 joincond = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                joincond = New DAL.JoinCondition(ColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                joincond = New DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincond)
 
             End If

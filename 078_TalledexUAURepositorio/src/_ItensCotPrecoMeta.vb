@@ -944,7 +944,7 @@ Public MustInherit Class _ItensCotPrecoMeta
 				jc = _joinparameter.JoinConditions.Item(columnaName)
 
 			Else
-				jc = New JoinCondition(columnaName, ColumnParameter)
+				jc = New JoinCondition(columnaName, ColumnParameter, Nothing, Operand)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

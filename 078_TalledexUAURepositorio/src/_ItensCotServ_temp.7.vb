@@ -607,7 +607,7 @@ Partial Public MustInherit Class _ItensCotServ_temp
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				condition = _joinparameter.JoinConditions(columnName)
 			Else
-				condition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 			Return condition

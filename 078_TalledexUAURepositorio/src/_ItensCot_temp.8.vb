@@ -701,7 +701,7 @@ Partial Public MustInherit Class _ItensCot_temp
 
                 ' The key built above is the condition's first argument, so the registered
                 ' condition carries the same text used for the lookup.
-                joincondition = New JoinCondition(cValue, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New JoinCondition(cValue, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
 
             End If

@@ -1523,7 +1523,7 @@ Public MustInherit Class _ItensCotaNet_temp
             If _joinparameter.JoinConditions.ContainsKey(fromName) Then
                 condition = _joinparameter.JoinConditions(fromName)
             Else
-                condition = New JoinCondition(fromName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(fromName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

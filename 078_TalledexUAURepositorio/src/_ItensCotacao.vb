@@ -2450,7 +2450,7 @@ Public MustInherit Class _ItensCotacao
 			If Me._joinparameter.JoinConditions.ContainsKey(fullName) Then
 				data = Me._joinparameter.JoinConditions(fullName)
 			Else
-				data = New JoinCondition(fullName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				data = New JoinCondition(fullName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(data)
 			End If
 

@@ -1216,7 +1216,7 @@ End Property
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				jc = _joinparameter.JoinConditions(columnName)
 			Else
-				jc = New JoinCondition( columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition( columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 				

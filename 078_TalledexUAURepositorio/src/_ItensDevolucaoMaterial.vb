@@ -1544,7 +1544,7 @@ Public MustInherit Class _ItensDevolucaoMaterial
 			If _joinparameter.JoinConditions.ContainsKey(parameterName) Then
 				jCondition = _joinparameter.JoinConditions(parameterName)
 			Else
-				jCondition = New JoinCondition(parameterName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				jCondition = New JoinCondition(parameterName, ColumnParameter, "", Operand, false, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jCondition)
 			End If
 	

@@ -1576,7 +1576,7 @@ Public MustInherit Class _ItensEntrega
 			If _joinparameter.JoinConditions.ContainsKey(pname) Then
 				join = _joinparameter.JoinConditions(pname)
 			Else
-				join = New JoinCondition(pname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(pname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 			Return join

@@ -2449,7 +2449,7 @@ Public MustInherit Class _ItensListaPrecoReferForn
             If Me._joinparameter.JoinConditions.ContainsKey(strFromColumn) Then
                 jConCriados = Me._joinparameter.JoinConditions(strFromColumn) 
             Else
-                jConCriados = New JoinCondition(strFromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jConCriados = New JoinCondition(strFromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jConCriados)
             End If
 

@@ -1895,7 +1895,7 @@ Public MustInherit Class _ItensListaPrecoReferencia
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				retval = _joinparameter.JoinConditions(ColumnName)
 			Else
-				retval = new JoinCondition(ColumnName, ColumnParameter)
+				retval = new JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
 				_joinparameter.AddJoinCondition(retval)
 			End If
 

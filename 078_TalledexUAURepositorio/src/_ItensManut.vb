@@ -972,8 +972,8 @@ Public MustInherit Class _ItensManut
       If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
         jWork = _joinparameter.JoinConditions.Item(ColumnName)
       Else
-        ' A new condition is created with the equal operand and no table name.
-        jWork = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.equal, False, Nothing, Nothing)
+        ' A new condition is created with the given operand and no table name.
+        jWork = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
         _joinparameter.AddJoinCondition(jWork)
       End If
       Return jWork

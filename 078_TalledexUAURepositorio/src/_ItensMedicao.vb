@@ -2062,7 +2062,7 @@ Public MustInherit Class _ItensMedicao
 
 				Else
 
-					clause = New JoinCondition(conditionColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					clause = New JoinCondition(conditionColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(clause)
 
 				End If

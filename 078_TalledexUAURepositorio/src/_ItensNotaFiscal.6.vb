@@ -600,7 +600,7 @@ Partial Public Class JoinClause
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Condition = _joinparameter.JoinConditions(ColumnName)
             Else
-                Condition = New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Condition = New JoinCondition(ColumnName, ColumnParameter, "", operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Condition)
             End If
 

@@ -1402,7 +1402,7 @@ Public MustInherit Class _ItensNotaFiscalEnt
 			If Me._joinparameter.JoinConditions.ContainsKey(fromalias) Then
 				condition = Me._joinparameter.JoinConditions(fromalias)
 			Else
-				condition = New JoinCondition(fromalias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(fromalias, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

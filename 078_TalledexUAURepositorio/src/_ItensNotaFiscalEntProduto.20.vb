@@ -216,7 +216,7 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
                 ' A new condition is added to the join parameter's collection right away. It
                 ' becomes part of the join as soon as this call returns, whether or not the
                 ' caller keeps the returned object.
-                retVal = New JoinCondition(joinColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                retVal = New JoinCondition(joinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(retVal)
             End If
 

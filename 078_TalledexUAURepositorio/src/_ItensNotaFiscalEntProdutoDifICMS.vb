@@ -1258,7 +1258,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoDifICMS
             If _joinparameter.JoinConditions.ContainsKey(ParentColumn) Then
                 condicao = _joinparameter.JoinConditions.Item(ParentColumn)
             Else
-                condicao = New JoinCondition(ParentColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(ParentColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
 

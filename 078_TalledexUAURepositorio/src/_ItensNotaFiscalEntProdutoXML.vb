@@ -2319,7 +2319,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
             Else
                 ' Unlike the tear-off conditions, a condition created here carries Nothing in
                 ' place of the table name.
-                FromColumn = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                FromColumn = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(FromColumn)
             End If
 

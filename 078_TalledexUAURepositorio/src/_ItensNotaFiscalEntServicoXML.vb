@@ -844,7 +844,7 @@ Public MustInherit Class _ItensNotaFiscalEntServicoXML
                 Return Me._joinparameter.JoinConditions.Item(columnName)
             End If
 
-            Dim condition As JoinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim condition As JoinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(condition)
             Return condition
 

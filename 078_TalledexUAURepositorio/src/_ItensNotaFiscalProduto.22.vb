@@ -95,7 +95,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             If _joinparameter.JoinConditions.ContainsKey(column) Then
                 join = _joinparameter.JoinConditions.Item(column)
             Else
-                join = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 ' Registering happens only after the key check, so a key is added once. This
                 ' relies on AddJoinCondition storing the condition under the same column text that

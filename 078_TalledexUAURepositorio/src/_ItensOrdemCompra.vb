@@ -1935,7 +1935,7 @@ Public MustInherit Class _ItensOrdemCompra
             If Me._joinparameter.JoinConditions.ContainsKey(sourceColumnAddJoin) Then
                 JoinC = Me._joinparameter.JoinConditions(sourceColumnAddJoin)
             Else
-                JoinC = New JoinCondition(sourceColumnAddJoin, ColumnParameter)
+                JoinC = New JoinCondition(sourceColumnAddJoin, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(JoinC)
             End If
 

@@ -1488,7 +1488,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 			If _joinparameter.JoinConditions.containsKey(columnName) Then
 				joinCond = _joinparameter.JoinConditions.item(columnName)
 			Else
-				joinCond = New JoinCondition(columnName, ColumnParameter)
+				joinCond = New JoinCondition(columnName, ColumnParameter, Nothing, Operand)
 				_joinparameter.AddJoinCondition(joinCond)
 			End If
 			

@@ -609,9 +609,9 @@ Partial Public MustInherit Class _ItensPatLoc
 			If Me._joinparameter.JoinConditions.ContainsKey(joinfrom) Then
 				j = Me._joinparameter.JoinConditions(joinfrom)
 			Else
-				' A new condition always starts with an empty value and the equality operand.
+				' A new condition always starts with an empty value and the given operand.
 				' Anything else has to be set on the returned object.
-				j = New JoinCondition(joinfrom, ColumnParameter, "", WhereParameter.Operand.eq, False, Nothing, Nothing)
+				j = New JoinCondition(joinfrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
     			Me._joinparameter.AddJoinCondition(j)
 			End If
 

@@ -755,7 +755,7 @@ Public MustInherit Class _ItensPreAcompEntrega
                 jc = _joinparameter.JoinConditions(ColumnName)
 
             Else
-                jc = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
 
             End If

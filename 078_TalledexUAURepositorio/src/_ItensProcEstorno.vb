@@ -1289,7 +1289,7 @@ MustInherit Public Class _ItensProcEstorno
 			If _joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
 				_ret = _joinparameter.JoinConditions(_ColumnName)
 			Else
-				_ret = New JoinCondition(_ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_ret = New JoinCondition(_ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(_ret)
 			End If
 			Return _ret

@@ -996,7 +996,7 @@ Public MustInherit Class _ItensReajcontrato
 				_JoinCond = _joinparameter.JoinConditions(_columnToAdd)
 			Else
 				_JoinCond = _
-				New JoinCondition(_columnToAdd, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				New JoinCondition(_columnToAdd, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(_JoinCond)
 			End If
 

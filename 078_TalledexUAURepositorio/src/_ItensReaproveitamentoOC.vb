@@ -1363,7 +1363,7 @@ Public MustInherit Class _ItensReaproveitamentoOC
 			If Me._joinparameter.JoinConditions.ContainsKey(nomeColuna) Then
 				condicao = Me._joinparameter.JoinConditions(nomeColuna)
 			Else
-				condicao = New JoinCondition(nomeColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condicao = New JoinCondition(nomeColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condicao)
 			End If
 

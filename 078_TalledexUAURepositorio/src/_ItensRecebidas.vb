@@ -711,11 +711,11 @@ Public MustInherit Class _ItensRecebidas
 			End If
 			Dim jcondition As JoinCondition
 			' An existing condition under the same key is returned as it is. A new one is
-			' created with Equal and added to the join.
+			' created with the given operand and added to the join.
 			If _joinparameter.JoinConditions.ContainsKey(colName) Then
 				jcondition = _joinparameter.JoinConditions(colName)
 			Else
-				jcondition = New JoinCondition(colName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jcondition = New JoinCondition(colName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jcondition)
 			End If
 			Return jcondition

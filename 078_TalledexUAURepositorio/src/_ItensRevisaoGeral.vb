@@ -998,7 +998,7 @@ Public MustInherit Class _ItensRevisaoGeral
             If Me._joinparameter.JoinConditions.ContainsKey(column) Then 
                 condition = Me._joinparameter.JoinConditions(column)
             Else
-                condition = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
             

@@ -1379,7 +1379,7 @@ Public MustInherit Class _ItensRevisaoPatrimonio
             If Me._joinparameter.JoinConditions.ContainsKey(fromkey) Then
                 condition = Me._joinparameter.JoinConditions(fromkey)
             Else
-                condition = New JoinCondition(fromkey, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                condition = New JoinCondition(fromkey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

@@ -1477,8 +1477,8 @@ Public MustInherit Class _ItensRevisaoProgramada
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = Me._joinparameter.JoinConditions(columnName)
             Else
-                ' New conditions are created with Operand.Equal and no table name.
-                condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions are created with the given operand and no table name.
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -1269,7 +1269,7 @@ Public MustInherit Class _ItensSimuladosConf
 			If Me._joinparameter.JoinConditions.ContainsKey(FromColumn) Then
 				where = Me._joinparameter.JoinConditions.Item(FromColumn)
 			Else
-				where = New JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 			

@@ -1387,7 +1387,7 @@ Public MustInherit Class _ItensSimuladosConfServ
 
 		    Else
 		        
-		        objJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+		        objJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		        Me._joinparameter.AddJoinCondition(objJoinCondition)
 
 		    End If

@@ -1316,7 +1316,7 @@ Public MustInherit Class _ItensSimuladosServ
             If _joinparameter.JoinConditions.ContainsKey(whereColumnName) Then
                 where = _joinparameter.JoinConditions(whereColumnName)
             Else    
-                where = New JoinCondition(whereColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(whereColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
             Return where

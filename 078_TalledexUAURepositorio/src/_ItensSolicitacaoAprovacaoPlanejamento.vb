@@ -2405,7 +2405,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 				result = Me._joinparameter.JoinConditions(ColumnName)
 			Else
 				' New conditions start with an empty value and no owning table name.
-				result = New JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				result = New JoinCondition(ColumnName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 				me._joinparameter.AddJoinCondition(result)
 			End If
 			

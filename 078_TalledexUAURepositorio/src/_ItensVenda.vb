@@ -1850,7 +1850,7 @@ Public MustInherit Class _ItensVenda
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Return DirectCast(Me._joinparameter.JoinConditions(ColumnName), JoinCondition)
             Else
-                Dim joinCondition As New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim joinCondition As New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
                 Return joinCondition
             End If

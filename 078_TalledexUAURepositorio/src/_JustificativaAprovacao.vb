@@ -1050,7 +1050,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
         End Sub
 
         ''' <summary>
-        ''' The Operand argument is taken but not passed on: the new condition is built with EQ.
+        ''' The new condition is built with the Operand argument, Equal by default.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition
             Dim ColumnName As String
@@ -1070,7 +1070,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 NewCondition = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                NewCondition =  New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                NewCondition =  New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(NewCondition)
             End If    
 

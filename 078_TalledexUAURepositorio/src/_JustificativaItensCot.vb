@@ -1203,7 +1203,7 @@ Public MustInherit Class _JustificativaItensCot
             If Me._joinparameter.JoinConditions.ContainsKey(_columnName) Then
                 ac = Me._joinparameter.JoinConditions.Item(_columnName)
             Else
-                ac = New JoinCondition(_columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ac = New JoinCondition(_columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(ac)
             End If
 

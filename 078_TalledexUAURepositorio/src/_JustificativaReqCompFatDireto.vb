@@ -1610,7 +1610,7 @@ Public ReadOnly Property Where As WhereClause
             If _joinparameter.JoinConditions.ContainsKey(AliasColumnName) Then                                
                 JoinCond = _joinparameter.JoinConditions(AliasColumnName)
             Else                    
-                JoinCond = New JoinCondition(AliasColumnName, ColumnParameter)
+                JoinCond = New JoinCondition(AliasColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(JoinCond)
             End If
 

@@ -827,7 +827,7 @@ Public MustInherit Class _JustificativasPadrao
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jc = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1499,9 +1499,9 @@ Public class ColumnNames
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 objJoinCondition = Me._joinparameter.JoinConditions.Item(ColumnName)
             Else
-                ' A new condition starts with the EQUAL operand and no table name, unlike the
+                ' A new condition starts with the given operand and no table name, unlike the
                 ' tear-off conditions, which carry "LancRendimentoLojista".
-                objJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                objJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 
                 Me._joinparameter.AddJoinCondition(objJoinCondition)
             End if        

@@ -858,7 +858,7 @@ Public MustInherit Class _LayoutTelaDesktop
 			If _joinparameter.JoinConditions.ContainsKey(keyParam) Then
 					result = _joinparameter.JoinConditions.Item(keyParam)
 			Else
-					result = New JoinCondition(keyParam, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					result = New JoinCondition(keyParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(result)
 			End If
 

@@ -726,7 +726,7 @@ Public MustInherit Class _LeadTimeUF
 		If _joinparameter.JoinConditions.ContainsKey(ColumnName) = True Then
 			condition = _joinparameter.JoinConditions.Item(ColumnName)
 		Else
-			condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(condition)
 		End If
 

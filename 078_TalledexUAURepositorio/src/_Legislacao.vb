@@ -1474,7 +1474,7 @@ Public MustInherit Class _Legislacao
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 _jc = DirectCast(Me._joinparameter.JoinConditions(ColumnName), Talledex.UAU.DAL.JoinCondition)
             Else
-                _jc = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _jc = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_jc)
             End If
 

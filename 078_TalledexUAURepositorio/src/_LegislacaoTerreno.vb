@@ -1372,7 +1372,7 @@ Public MustInherit Class _LegislacaoTerreno
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 JC = _joinparameter.JoinConditions(ColumnName)
             Else
-                JC = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JC = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JC)
             End If
             Return JC

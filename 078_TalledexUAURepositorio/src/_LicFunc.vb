@@ -2708,8 +2708,8 @@ Public MustInherit Class _LicFunc
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				where = _joinparameter.JoinConditions(key)
 			Else
-				' The new condition uses the computed key as its column and the Equal operand.
-				where = new JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal,False, nothing, Nothing)
+				' The new condition uses the computed key as its column and the given operand.
+				where = new JoinCondition(key, ColumnParameter, "", Operand,False, nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 			

@@ -1251,7 +1251,7 @@ Public MustInherit Class _LicFuncPerdaAqFerias
 			If _joinparameter.JoinConditions.ContainsKey(ColName) Then
 				joincondition = _joinparameter.JoinConditions(ColName)
 			Else
-				joincondition = New JoinCondition(ColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joincondition = New JoinCondition(ColName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joincondition)
 			End If
 

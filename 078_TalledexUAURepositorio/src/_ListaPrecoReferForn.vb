@@ -1539,7 +1539,7 @@ Public MustInherit Class _ListaPrecoReferForn
             If Me._joinparameter.JoinConditions.ContainsKey(fromAlias) = True Then
                 join = Me._joinparameter.JoinConditions(fromAlias)
             Else
-                join = New JoinCondition(fromAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(fromAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

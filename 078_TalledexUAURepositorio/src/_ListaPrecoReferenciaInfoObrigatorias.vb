@@ -1054,7 +1054,7 @@ Public MustInherit Class _ListaPrecoReferenciaInfoObrigatorias
 
             Dim MyJoinCondition As JoinCondition
 
-            MyJoinCondition = New JoinCondition(s_ColumnParameterName, ColumnParameter, "", WhereParameter.Operand.EQual, False, Nothing, Nothing)
+            MyJoinCondition = New JoinCondition(s_ColumnParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(MyJoinCondition)
             Return MyJoinCondition
         End Function

@@ -884,7 +884,7 @@ MustInherit Public Class _ListaPrecoReferenciaObrasExcluidas
             If Me._joinparameter.JoinConditions.ContainsKey(fromField) Then
                 AddJoinCondition = Me._joinparameter.JoinConditions(fromField)
             Else
-                AddJoinCondition = New JoinCondition(fromField, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                AddJoinCondition = New JoinCondition(fromField, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(AddJoinCondition)
             End If
             

@@ -733,7 +733,7 @@ Public MustInherit Class _LocalArmazenamento
 
             Else
 
-                condtition = New JoinCondition(originTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condtition = New JoinCondition(originTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(
                     condtition

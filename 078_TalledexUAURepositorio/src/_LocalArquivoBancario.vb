@@ -1254,7 +1254,7 @@ Public MustInherit Class _LocalArquivoBancario
 			If Me._joinparameter.JoinConditions.ContainsKey(WhereColumn) Then
 				jc = Me._joinparameter.JoinConditions(WhereColumn)
 			Else
-				jc = New JoinCondition(WhereColumn, ColumnParameter)
+				jc = New JoinCondition(WhereColumn, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -926,7 +926,7 @@ Public MustInherit Class _LocalAtendimentoFila
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 joinCondition = _joinparameter.JoinConditions(ColumnName)
             Else
-                joinCondition = new Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = new Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
             End If
 

@@ -943,7 +943,7 @@ Public MustInherit Class _LocalAtendimentoFilaCorretor
             If _joinparameter.JoinConditions.ContainsKey(ParameterName) Then
                  condition = _joinparameter.JoinConditions(ParameterName)
             Else
-                condition = new JoinCondition(ParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = new JoinCondition(ParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             

@@ -1345,7 +1345,7 @@ Public MustInherit Class _LocalInsEstoque
             If Me._joinparameter.JoinConditions.ContainsKey(_joinOn) Then
                 _condition = CType(Me._joinparameter.JoinConditions(_joinOn), DAL.JoinCondition)
             Else					
-                _condition = New JoinCondition(_joinOn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _condition = New JoinCondition(_joinOn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_condition)
             End If
 			

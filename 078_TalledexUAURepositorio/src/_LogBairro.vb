@@ -683,7 +683,7 @@ Inherits SqlClientEntity
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = _joinparameter.JoinConditions(columnName)
             Else
-                condition = New DAL.JoinCondition(columnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             AddJoinCondition = condition

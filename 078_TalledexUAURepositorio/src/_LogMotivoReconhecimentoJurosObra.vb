@@ -404,7 +404,7 @@ Public MustInherit Class _LogMotivoReconhecimentoJurosObra
             If _joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
                 jc = _joinparameter.JoinConditions(_ColumnName)
             Else
-                jc = New JoinCondition(_ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(_ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             Return jc

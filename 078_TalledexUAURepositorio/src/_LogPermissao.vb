@@ -1170,7 +1170,7 @@ Public MustInherit Class _LogPermissao
 			If _joinparameter.JoinConditions.ContainsKey(column) Then
 				condition = _joinparameter.JoinConditions(column)
 			Else
-				condition = new JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = new JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

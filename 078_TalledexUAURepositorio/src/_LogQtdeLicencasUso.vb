@@ -363,7 +363,7 @@ Public MustInherit Class _LogQtdeLicencasUso
 
                 ' The table argument is Nothing here, while the tear-off conditions pass
                 ' "LogQtdeLicencasUso".
-                where = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
 
                 Me._joinparameter.AddJoinCondition(where)

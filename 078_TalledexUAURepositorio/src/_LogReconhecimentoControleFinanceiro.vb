@@ -1067,7 +1067,7 @@ Public MustInherit Class _LogReconhecimentoControleFinanceiro
             If _joinparameter.JoinConditions.ContainsKey(sFromColumn) Then
                  JCondition = DirectCast(_joinparameter.JoinConditions(sFromColumn), JoinCondition)
             Else
-                JCondition = New JoinCondition(sFromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JCondition = New JoinCondition(sFromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JCondition)
             End If
 

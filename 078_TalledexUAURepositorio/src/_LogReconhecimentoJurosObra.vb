@@ -519,7 +519,7 @@ Public MustInherit Class _LogReconhecimentoJurosObra
            If _joinparameter.JoinConditions.ContainsKey(conditionFrom) Then
                where = _joinparameter.JoinConditions(conditionFrom)
            Else
-               where = New JoinCondition(conditionFrom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               where = New JoinCondition(conditionFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
                _joinparameter.AddJoinCondition(where)
            End If
            Return where

@@ -648,7 +648,7 @@ Partial Public MustInherit Class _LogWebhook
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then 
 				Condition = _joinparameter.JoinConditions.Item(ColumnName)
 			Else
-				Condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(Condition)
 			End If
 

@@ -1902,7 +1902,7 @@ Public MustInherit Class _LotacaoTributaria
 			If Me._joinparameter.JoinConditions.ContainsKey(mColumnName) Then
 				mJoinCondition = Me._joinparameter.JoinConditions(mColumnName)
 			Else
-				mJoinCondition = New JoinCondition(mColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				mJoinCondition = New JoinCondition(mColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(mJoinCondition)
 			End If
 			Return mJoinCondition

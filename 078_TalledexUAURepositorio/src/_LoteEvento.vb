@@ -1390,8 +1390,8 @@ Public MustInherit Class _LoteEvento
                 Return _joinparameter.JoinConditions(col)
             End If
 
-            ' The new condition is always created with Equal, whatever Operand was passed.
-            Dim jc As JoinCondition = New JoinCondition(col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            ' The new condition is created with the Operand passed in.
+            Dim jc As JoinCondition = New JoinCondition(col, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(jc)
             Return jc
         End Function

@@ -1081,7 +1081,7 @@ Public MustInherit Class _LoteEventoREINF
 				condition = _joinparameter.JoinConditions(conditioname)
 			Else
 
-				condition = New JoinCondition(conditioname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(conditioname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

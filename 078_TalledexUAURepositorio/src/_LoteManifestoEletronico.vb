@@ -716,7 +716,7 @@ Public MustInherit Class _LoteManifestoEletronico
             If _joinparameter.JoinConditions.ContainsKey(FromColumn) Then
                 joincondparam = _joinparameter.JoinConditions(FromColumn)
             Else
-                joincondparam = New JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                joincondparam = New JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joincondparam)
             End If
 			

@@ -724,7 +724,7 @@ Public MustInherit Class _MailTemp
         If Me._joinparameter.JoinConditions.ContainsKey(ColumName) Then
             whereCondition = Me._joinparameter.JoinConditions(ColumName)
         Else
-            whereCondition = new JoinCondition(ColumName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            whereCondition = new JoinCondition(ColumName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(whereCondition)      
         End If
 

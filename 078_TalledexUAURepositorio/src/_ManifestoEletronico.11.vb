@@ -428,7 +428,7 @@ Partial Public MustInherit Class _ManifestoEletronico
 			If Me._joinparameter.JoinConditions.ContainsKey(kName) Then
 				join = Me._joinparameter.JoinConditions(kName)
 			Else
-				join = New JoinCondition(kName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(kName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(join)
 			End If
 

@@ -1108,7 +1108,7 @@ Public MustInherit Class _ManifestoEletronicoCIOT
             If _joinparameter.JoinConditions.ContainsKey(Key) Then
                 returnCondition = _joinparameter.JoinConditions(Key)
             Else
-                returnCondition = New JoinCondition (Key, ColumnParameter )
+                returnCondition = New JoinCondition (Key, ColumnParameter , Nothing, Operand)
                 _joinparameter.AddJoinCondition(returnCondition)
             End If
             Return returnCondition

@@ -960,7 +960,7 @@ Public Class JoinClause
             If _joinparameter.JoinConditions.ContainsKey(columName) Then
                 jp = _joinparameter.JoinConditions(columName)
             Else
-                jp = New JoinCondition(columName,ColumnParameter,"",Talledex.UAU.DAL.WhereParameter.Operand.Equal,False,Nothing, Nothing)
+                jp = New JoinCondition(columName,ColumnParameter,"",Operand,False,Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jp)
             End If
         Return (jp)

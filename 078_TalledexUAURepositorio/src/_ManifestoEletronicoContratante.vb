@@ -762,7 +762,7 @@ Public MustInherit Class _ManifestoEletronicoContratante
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 _cond = Me._joinparameter.JoinConditions(columnName)
             Else
-                _cond = New JoinCondition(columnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _cond = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_cond)
             End If
 

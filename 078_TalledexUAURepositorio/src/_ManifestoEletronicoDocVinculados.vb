@@ -673,7 +673,7 @@ Public MustInherit Class _ManifestoEletronicoDocVinculados
         if _joinparameter.JoinConditions.ContainsKey(key) Then
             obj = _joinparameter.JoinConditions.Item(key)            
         Else
-            obj = New JoinCondition(key, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            obj = New JoinCondition(key, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(obj)
         End If
 

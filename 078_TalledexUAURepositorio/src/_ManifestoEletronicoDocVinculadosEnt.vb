@@ -723,7 +723,7 @@ Public MustInherit Class _ManifestoEletronicoDocVinculadosEnt
            If Me._joinparameter.JoinConditions.ContainsKey(FromColumn) Then
                jc = Me._joinparameter.JoinConditions(FromColumn)
            Else
-               jc = New JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               jc = New JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                Me._joinparameter.AddJoinCondition(jc)
 

@@ -928,7 +928,7 @@ Public MustInherit Class _ManifestoEletronicoMunicipDescarregamento
             If Me._JoinParameter.JoinConditions.ContainsKey(ColumnName) Then
                 JoinCond = Me._JoinParameter.JoinConditions.Item(ColumnName)
             Else
-                JoinCond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._JoinParameter.AddJoinCondition(JoinCond)
             End If
 

@@ -849,7 +849,7 @@ Public MustInherit Class _ManifestoEletronicoPercurso
 
 			Else
 
-				condition = New JoinCondition(Column, ColumnParameter)
+				condition = New JoinCondition(Column, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(condition)
 
 			End If

@@ -672,7 +672,7 @@ Public MustInherit Class _ManifestoEletronicoProdPredominante
 			If Me._joinparameter.JoinConditions.ContainsKey(strColumnNameFromTable) Then
 				where = Me._joinparameter.JoinConditions(strColumnNameFromTable)
 			Else
-				where = new JoinCondition(strColumnNameFromTable, ColumnParameter)
+				where = new JoinCondition(strColumnNameFromTable, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 	

@@ -1265,7 +1265,7 @@ Public MustInherit Class _ManifestoEletronicoValePedagio
             If _joinparameter.JoinConditions.ContainsKey(nomeColuna) Then
                 condicao = _joinparameter.JoinConditions(nomeColuna)
             Else
-                condicao = New JoinCondition(nomeColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(nomeColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
 

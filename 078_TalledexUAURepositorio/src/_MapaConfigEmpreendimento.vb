@@ -3051,7 +3051,7 @@ Private _clause as AggregateClause
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 objret = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                objret = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objret = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objret)
             End If
 

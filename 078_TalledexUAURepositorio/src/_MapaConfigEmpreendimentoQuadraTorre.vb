@@ -914,7 +914,7 @@ Public MustInherit Class _MapaConfigEmpreendimentoQuadraTorre
 			If _joinparameter.JoinConditions.ContainsKey(StrParameterName) Then
 				JCondition = _joinparameter.JoinConditions(StrParameterName)
 			Else
-				JCondition = New JoinCondition(StrParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JCondition = New JoinCondition(StrParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JCondition)
 			End If
 

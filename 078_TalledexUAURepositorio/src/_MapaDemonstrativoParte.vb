@@ -1655,7 +1655,7 @@ Public MustInherit Class _MapaDemonstrativoParte
                 clsJoinCondition = Me._joinparameter.JoinConditions.Item(KeyMap)
             Else
 
-                clsJoinCondition = New JoinCondition(KeyMap, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                clsJoinCondition = New JoinCondition(KeyMap, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(clsJoinCondition)
             End If
 

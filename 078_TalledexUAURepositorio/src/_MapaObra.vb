@@ -994,7 +994,7 @@ Public MustInherit Class _MapaObra
             If _joinparameter.JoinConditions.ContainsKey(LeftColumnName) Then
                 where = _joinparameter.JoinConditions(LeftColumnName)
             Else
-                where = New JoinCondition(LeftColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(LeftColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
 

@@ -1323,7 +1323,7 @@ Public MustInherit Class _MapaOrcamento
             If _joinparameter.JoinConditions.ContainsKey(column) Then
                 jc = _joinparameter.JoinConditions(column)
             Else
-                jc = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

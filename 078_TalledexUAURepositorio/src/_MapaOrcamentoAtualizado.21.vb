@@ -156,7 +156,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
             If Me._joinparameter.JoinConditions.ContainsKey(parmeterName) Then
                 joinCond = Me._joinparameter.JoinConditions(parmeterName)
             else
-                joinCond = New Talledex.UAU.DAL.JoinCondition(parmeterName, ColumnParameter)
+                joinCond = New Talledex.UAU.DAL.JoinCondition(parmeterName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End if
 

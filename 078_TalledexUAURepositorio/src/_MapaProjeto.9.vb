@@ -177,7 +177,7 @@ Partial Public MustInherit Class _MapaProjeto
 				' The table argument is passed as Nothing here, while the tear-off properties pass
 				' "MapaProjeto". Conditions made here and there are therefore built differently
 				' even for the same column.
-				grupo = New JoinCondition(tableProperty, ColumnParameter, "", , , , Nothing)
+				grupo = New JoinCondition(tableProperty, ColumnParameter, "", Operand, , , Nothing)
 				Me._joinparameter.AddJoinCondition(grupo)
 			End If
 

@@ -783,7 +783,7 @@ Public MustInherit Class _MarcaModelo
 			If _joinparameter.JoinConditions.ContainsKey(column) Then
 				jp = _joinparameter.JoinConditions(column)
 			Else
-				jp = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jp = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jp)
 			End If
 

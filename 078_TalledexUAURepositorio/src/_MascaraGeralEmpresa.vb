@@ -933,7 +933,7 @@ Public MustInherit Class _MascaraGeralEmpresa
 			If Me._joinparameter.JoinConditions.ContainsKey(columnFromName) Then
 				retJoin = Me._joinparameter.JoinConditions(columnFromName)
 			Else
-				retJoin = New JoinCondition(columnFromName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing) 
+				retJoin = New JoinCondition(columnFromName, ColumnParameter, "", Operand, False, Nothing, Nothing) 
 				Me._joinparameter.AddJoinCondition(retJoin)
 			End If
 	

@@ -757,7 +757,7 @@ Public MustInherit Class _MascaraPlcEmp
 				TearOff = Me._joinparameter.JoinConditions(CheckName)
 			Else
 
-				TearOff = New JoinCondition(CheckName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				TearOff = New JoinCondition(CheckName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(TearOff)
 			End If
 			Return TearOff

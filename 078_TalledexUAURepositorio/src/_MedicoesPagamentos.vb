@@ -1177,7 +1177,7 @@ Public MustInherit Class _MedicoesPagamentos
             End If
             
             If Not Contains Then
-               objJoinCondition = New Talledex.UAU.DAL.JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               objJoinCondition = New Talledex.UAU.DAL.JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                _joinparameter.AddJoinCondition(objJoinCondition)
             End If
             Return objJoinCondition      

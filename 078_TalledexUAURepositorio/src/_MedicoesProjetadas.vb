@@ -929,7 +929,7 @@ Public MustInherit Class _MedicoesProjetadas
 		If Me._joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
 			_join = Me._joinparameter.JoinConditions.Item(fromColumnName)
 		Else
-			_join = New JoinCondition(fromColumnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			_join = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(_join)
 		End If
 

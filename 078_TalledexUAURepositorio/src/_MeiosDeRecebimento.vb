@@ -778,7 +778,7 @@ Public MustInherit Class _MeiosDeRecebimento
             If (_joinparameter.JoinConditions.ContainsKey(FromColumn)) Then
                 condition = _joinparameter.JoinConditions(FromColumn)
             Else
-                condition = New JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

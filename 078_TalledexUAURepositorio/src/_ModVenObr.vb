@@ -1187,8 +1187,7 @@ Public MustInherit Class _ModVenObr
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jc = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                ' The Operand argument is not passed on to the new condition.
-                jc = New JoinCondition(ColumnName, ColumnParameter, "")
+                jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

@@ -142,7 +142,7 @@ Partial Public MustInherit Class _ModVenParcela
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 Return _joinparameter.JoinConditions(columnName)
             Else
-                Dim param As New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim param As New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' The condition is registered before it is returned, so the caller's object is the
                 ' one stored under columnName.
                 _joinparameter.AddJoinCondition(param)

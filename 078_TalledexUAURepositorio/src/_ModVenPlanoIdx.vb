@@ -1058,7 +1058,7 @@ Public MustInherit Class _ModVenPlanoIdx
 			If _joinparameter.JoinConditions.ContainsKey(nome) Then
 				join = _joinparameter.JoinConditions(nome)
 			Else
-				join = New Talledex.UAU.DAL.JoinCondition(nome, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New Talledex.UAU.DAL.JoinCondition(nome, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 

@@ -950,7 +950,7 @@ End Class
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 result = Me._joinparameter.JoinConditions.Item(columnName)
             Else
-                result = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(result)
             End If
             Return result

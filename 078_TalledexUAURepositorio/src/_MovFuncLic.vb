@@ -794,7 +794,7 @@ Public MustInherit Class _MovFuncLic
                 joincondition = _joinparameter.JoinConditions(name)
             Else
                 ' Unlike the tear-off conditions, this one names no owning table.
-                joincondition = New JoinCondition(name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New JoinCondition(name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joincondition)
             End If
 

@@ -1771,9 +1771,9 @@ Public MustInherit Class _MovFuncObra
             If _joinparameter.JoinConditions.ContainsKey(LeftColumn) Then
                 retVal = _joinparameter.JoinConditions.Item(LeftColumn)
             Else
-                ' The condition is built with Equal, and no table name is passed here, unlike the
+                ' The condition takes the given operand; no table name is passed here, unlike the
                 ' tear-off properties.
-                retVal = New Talledex.UAU.DAL.JoinCondition(LeftColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                retVal = New Talledex.UAU.DAL.JoinCondition(LeftColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(retVal)
             End If
 

@@ -1157,7 +1157,7 @@ Public MustInherit Class _MovFuncVinculo
                 joincond = Me._joinparameter.JoinConditions(FormattedColumnNameFromJoinedTable)
             Else
                 joincond = New JoinCondition(FormattedColumnNameFromJoinedTable, ColumnParameter,"", _
-		                                WhereParameter.Operand.Equal, false, Nothing, Nothing)
+		                                Operand, false, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincond)
             End If
 

@@ -1141,7 +1141,7 @@ Public MustInherit Class [_Nacao]
 			If Me._joinparameter.JoinConditions.ContainsKey (JoinColumnName) Then
 				jc = Me._joinparameter.JoinConditions (JoinColumnName)
 			Else
-				jc = New JoinCondition(JoinColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(JoinColumnName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition (jc)
 			End If
 

@@ -742,7 +742,7 @@ Public MustInherit Class _NaturezaJur
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 value = _joinparameter.JoinConditions.Item(key)
             Else
-                value = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                value = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(value)
             End If
 

@@ -866,7 +866,7 @@ Inherits SqlClientEntity
                 where = Me._joinparameter.JoinConditions.Item(SourceColumnParam)
             Else
                 '<-- se tiver a mesma junção não adiciona novamente
-                where = New JoinCondition(SourceColumnParam, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(SourceColumnParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
             Return where

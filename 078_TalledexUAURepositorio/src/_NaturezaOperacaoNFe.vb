@@ -764,7 +764,7 @@ Public MustInherit Class _NaturezaOperacaoNFe
             If (_joinparameter.JoinConditions.ContainsKey(joinColumnName)) Then
                 joincondition = CType(_joinparameter.JoinConditions.Item(joinColumnName), Talledex.UAU.DAL.JoinCondition)
             Else
-                joincondition = New Talledex.UAU.DAL.JoinCondition(joinColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New Talledex.UAU.DAL.JoinCondition(joinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joincondition)
             End If
 

@@ -1076,7 +1076,7 @@ Public MustInherit Class _NotaFiscalAutorizacaoXML
 			If Me._joinparameter.JoinConditions.ContainsKey(comparedColumnName) Then
 				jc = Me._joinparameter.JoinConditions.Item(comparedColumnName)
 			Else
-				jc = New JoinCondition(comparedColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(comparedColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 

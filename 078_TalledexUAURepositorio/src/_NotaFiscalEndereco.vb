@@ -553,7 +553,7 @@ Public MustInherit Class _NotaFiscalEndereco
             If Me._joinparameter.JoinConditions.ContainsKey(aliasColuna) Then
                 condicao = Me._joinparameter.JoinConditions(aliasColuna)
             Else
-                condicao = New JoinCondition(aliasColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(aliasColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condicao)
             End If
 

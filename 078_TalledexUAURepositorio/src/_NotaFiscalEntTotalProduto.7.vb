@@ -569,9 +569,9 @@ Partial Public MustInherit Class _NotaFiscalEntTotalProduto
             If Me._joinparameter.JoinConditions.ContainsKey(ParamColumnName) Then
                 RetVal = Me._joinparameter.JoinConditions.Item(ParamColumnName)
             Else
-                ' A new condition is always built with Equal and an empty value. The column
+                ' A new condition is built with the given operand and an empty value. The column
                 ' parameter and the key built above are stored with it.
-                RetVal = new JoinCondition(ParamColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                RetVal = new JoinCondition(ParamColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(RetVal)
             End If
 

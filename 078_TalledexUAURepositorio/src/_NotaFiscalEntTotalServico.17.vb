@@ -344,9 +344,8 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
             If _joinparameter.JoinConditions.ContainsKey(key) Then
                 result = _joinparameter.JoinConditions.Item(key)
             Else
-                ' The stored condition is created with the Equal operand whatever Operand the
-                ' caller passed.
-                Dim columToJoin As New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' The stored condition is created with the Operand the caller passed.
+                Dim columToJoin As New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' The condition is registered on the join before it is returned, so the
                 ' caller's later changes to the returned object apply to the stored entry.
                 _joinparameter.AddJoinCondition(columToJoin)

@@ -1105,7 +1105,7 @@ cmd.Parameters(Parameters.Identificador_nfets.Name).Direction = gblt_UAUADODB.Pa
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 joincond = Me._joinparameter.JoinConditions(key)
             Else
-                joincond = New DAL.JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincond = New DAL.JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincond)
             End If
             Return joincond

@@ -819,8 +819,8 @@ Public MustInherit Class _NotaFiscalEnvio
 			If _joinparameter.JoinConditions.ContainsKey(JoinColName) then
 				retorno = _joinparameter.JoinConditions(JoinColName)
 			else
-				' The condition is always created with Equal.
-				retorno = New JoinCondition(JoinColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' The condition is created with the given operand.
+				retorno = New JoinCondition(JoinColName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(retorno)		
 			End If
 

@@ -907,7 +907,7 @@ Public MustInherit Class _NotaFiscalLoteNFe
 				If _joinparameter.JoinConditions.ContainsKey(ColumnAlias) Then
 					_jc = _joinparameter.JoinConditions.Item(ColumnAlias)
 				Else
-					_jc = New JoinCondition(ColumnAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					_jc = New JoinCondition(ColumnAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition( _jc ) 
 				End If
 					

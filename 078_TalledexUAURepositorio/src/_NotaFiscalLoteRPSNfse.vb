@@ -832,7 +832,7 @@ Partial Public MustInherit Class _NotaFiscalLoteRPSNfse
 
             Else
 
-                joinCondition = New JoinCondition(conditionName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(conditionName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
 
             End If

@@ -1024,7 +1024,7 @@ Public MustInherit Class _NotaFiscalReferenciada
             If Me._joinparameter.JoinConditions.ContainsKey(JoinKey) Then
                 NewJoin = Me._joinparameter.JoinConditions.Item(JoinKey)
             Else
-                NewJoin = New JoinCondition(JoinKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                NewJoin = New JoinCondition(JoinKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(NewJoin)
             End If
             Return NewJoin

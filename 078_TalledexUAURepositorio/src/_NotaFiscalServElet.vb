@@ -2894,7 +2894,7 @@ End If
 If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 	jf = _joinparameter.JoinConditions(ColumnName)
 Else
-	jf = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	jf = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	_joinparameter.AddJoinCondition(jf)
 End If
 

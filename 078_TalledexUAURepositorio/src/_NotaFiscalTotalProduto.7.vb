@@ -341,7 +341,7 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
 			If Me._joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
 				where = Me._joinparameter.JoinConditions(FromColumnName)
 			Else
-				where = New JoinCondition(FromColumnName, ColumnParameter)
+				where = New JoinCondition(FromColumnName, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 			Return where

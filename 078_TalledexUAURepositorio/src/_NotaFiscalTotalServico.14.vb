@@ -185,8 +185,8 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
                 ' valid as an object.
                 jCond = _joinparameter.JoinConditions(strTable)
             Else
-                ' A freshly created condition always uses WhereParameter.Operand.Equal.
-                jCond = New JoinCondition(strTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A freshly created condition uses the given operand.
+                jCond = New JoinCondition(strTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' Registering on the JoinParameter is what makes the condition part of the query.
                 ' Once added, it stays until ClearJoinConditions empties the collection.
                 _joinparameter.AddJoinCondition(jCond)

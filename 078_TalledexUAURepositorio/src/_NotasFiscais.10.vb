@@ -353,9 +353,9 @@ Partial Public MustInherit Class _NotasFiscais
 					Return Me._joinparameter.JoinConditions(key)
 				end if
 				
-				' The condition is always built with Operand.Equal, and Nothing is passed in the
+				' The condition is built with the given operand, and Nothing is passed in the
 				' position where the tear-off passes the table name.
-				Dim join as New JoinCondition(key,ColumnParameter,"",WhereParameter.Operand.Equal,false,Nothing,nothing)
+				Dim join as New JoinCondition(key,ColumnParameter,"",Operand,false,Nothing,nothing)
 				' Registering before returning makes a second call with the same key hit the
 				' ContainsKey branch above instead of adding a duplicate.
 				Me._joinparameter.AddJoinCondition(join)

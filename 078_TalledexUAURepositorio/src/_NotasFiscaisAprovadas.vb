@@ -795,7 +795,7 @@ End Class
 			If(Me._joinparameter.JoinConditions.ContainsKey(_Joinparameter_ApelidoStr))Then
 				joi = Me._joinparameter.JoinConditions(_Joinparameter_ApelidoStr)
 			Else
-				joi = new JoinCondition(_Joinparameter_ApelidoStr, ColumnParameter, "")
+				joi = new JoinCondition(_Joinparameter_ApelidoStr, ColumnParameter, "", Operand)
 				Me._joinparameter.AddJoinCondition(joi)
 			End If
 			Return joi

@@ -297,7 +297,7 @@ Partial Public MustInherit Class _NotasFiscaisEnt
 				If _joinparameter.JoinConditions.ContainsKey(RightSide) Then
 					c = _joinparameter.JoinConditions(RightSide)
 				Else
-					c = New JoinCondition(RightSide, ColumnParameter)
+					c = New JoinCondition(RightSide, ColumnParameter, Nothing, Operand)
 					' The new condition is added only on this branch, so each distinct RightSide
 					' appears once in JoinConditions.
 					_joinparameter.AddJoinCondition(c)

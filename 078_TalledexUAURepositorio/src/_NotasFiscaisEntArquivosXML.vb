@@ -629,7 +629,7 @@ Public MustInherit Class _NotasFiscaisEntArquivosXML
                 Condition = _joinparameter.JoinConditions(PropertyName)
             Else
                 'A ligação será feita com a propriedade especificada
-                Condition = New JoinCondition(PropertyName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Condition = New JoinCondition(PropertyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Condition)
             End If
 

@@ -1397,7 +1397,7 @@ Public MustInherit Class _NotasFiscaisEntEndereco
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 parameter = _joinparameter.JoinConditions(columnName)
             Else
-                parameter = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                parameter = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(parameter)
             End If
 

@@ -788,7 +788,7 @@ Public MustInherit Class _NotasFiscaisEntStatus
             If Me._joinparameter.JoinConditions.ContainsKey(fromColumnNamePrefixedWithTable) Then
                 join = Me._joinparameter.JoinConditions(fromColumnNamePrefixedWithTable)
             Else
-                join = New JoinCondition(fromColumnNamePrefixedWithTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(fromColumnNamePrefixedWithTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

@@ -1326,7 +1326,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 		        Cond = Me._joinparameter.JoinConditions(FromField)
 		        
 	        Else
-		        Cond = New Talledex.UAU.DAL.JoinCondition(FromField, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+		        Cond = New Talledex.UAU.DAL.JoinCondition(FromField, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		        Me._joinparameter.AddJoinCondition(Cond)
 	        End If
 	        Return Cond

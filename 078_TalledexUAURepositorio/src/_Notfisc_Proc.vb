@@ -669,7 +669,7 @@ Public Sub Item(ByVal Index As Integer)
            If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			joinCnd = CType(Me._joinparameter.JoinConditions.Item(ColumnName), JoinCondition)
 		else
-			joinCnd = new JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, false, Nothing, Nothing)
+			joinCnd = new JoinCondition(ColumnName, ColumnParameter, String.Empty, Operand, false, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(joinCnd)
 		End If
 

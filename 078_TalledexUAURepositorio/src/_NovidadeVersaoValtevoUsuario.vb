@@ -616,7 +616,7 @@ Public MustInherit Class _NovidadeVersaoValtevoUsuario
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 where = _joinparameter.JoinConditions(ColumnName)
             Else
-                where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
 

@@ -999,7 +999,7 @@ Public MustInherit Class _NovidadesVersao
 		If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			j = Me._joinparameter.JoinConditions(ColumnName)
 		Else 
-				j = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				j = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(j)
 		End If
 

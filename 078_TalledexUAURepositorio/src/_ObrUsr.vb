@@ -1109,7 +1109,7 @@ Public MustInherit Class _ObrUsr
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				join = _joinparameter.JoinConditions(key)
 			Else
-				join = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 			

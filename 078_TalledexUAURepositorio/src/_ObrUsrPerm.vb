@@ -865,9 +865,9 @@ Public MustInherit Class _ObrUsrPerm
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 join = _joinparameter.JoinConditions(ColumnName)
             Else
-                ' A new condition is created with WhereParameter.Operand.EQUAL and no table
+                ' A new condition is created with the given operand and no table
                 ' name, unlike the TearOffJoinParameter conditions, which carry "ObrUsrPerm".
-                join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+                join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
             Return join

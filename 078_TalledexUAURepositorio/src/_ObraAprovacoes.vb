@@ -803,7 +803,7 @@ Public MustInherit Class _ObraAprovacoes
             If Me._joinparameter.JoinConditions.ContainsKey(FromJoinedTableColumn) Then
                 J = Me._joinparameter.JoinConditions(FromJoinedTableColumn)
             Else
-                J = New JoinCondition(FromJoinedTableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                J = New JoinCondition(FromJoinedTableColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(J)
             End If
 

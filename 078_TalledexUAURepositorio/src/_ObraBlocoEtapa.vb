@@ -583,7 +583,7 @@ Public MustInherit Class _ObraBlocoEtapa
 			If (_joinparameter.JoinConditions.ContainsKey(FromColumnName)) Then
 				_joincondition = _joinparameter.JoinConditions.Item(FromColumnName)
 			Else
-				_joincondition = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_joincondition = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(_joincondition)
 			End If
 

@@ -1097,7 +1097,7 @@ Public MustInherit Class _ObraConfigPgto
             If _joinparameter.JoinConditions.ContainsKey(ConditionColumnName) Then
                 result = _joinparameter.JoinConditions.Item(ConditionColumnName)
             Else
-                result = New JoinCondition(ConditionColumnName, ColumnParameter, "", WhereParameter.Operand.Equals, False, Nothing, Nothing)
+                result = New JoinCondition(ConditionColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(result)
             End If
             Return result

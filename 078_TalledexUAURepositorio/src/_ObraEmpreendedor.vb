@@ -522,7 +522,7 @@ Public MustInherit Class _ObraEmpreendedor
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 _conditon = Me._joinparameter.JoinConditions(key)
             Else
-                _conditon = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+                _conditon = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_conditon)
             End If
             Return _conditon

@@ -646,7 +646,7 @@ Public MustInherit Class _ObraModContratoWebMensPes
             If _joinparameter.JoinConditions.ContainsKey(Key) Then
                 Return _joinparameter.JoinConditions(Key)
             End If
-            Dim newParam As JoinCondition = New JoinCondition(Key, ColumnParameter)
+            Dim newParam As JoinCondition = New JoinCondition(Key, ColumnParameter, Nothing, Operand)
             Me._joinparameter.AddJoinCondition(newParam)
             Return newParam
         End Function

@@ -1244,7 +1244,7 @@ Public MustInherit Class _ObraModContratoWebMensProd
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 condition = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                condition = New JoinCondition(ColumnName, ColumnParameter)
+                condition = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

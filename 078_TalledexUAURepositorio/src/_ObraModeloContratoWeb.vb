@@ -599,7 +599,7 @@ Private _whereClause As WhereClause = Nothing
 		If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			where = _joinparameter.JoinConditions(ColumnName)
 		Else
-			where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			where = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(Where)
 		End If
 

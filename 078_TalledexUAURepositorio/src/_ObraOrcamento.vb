@@ -1025,7 +1025,7 @@ Public MustInherit Class _ObraOrcamento
 				If _joinparameter.JoinConditions.ContainsKey(colname) = True Then
 					result = CType(_joinparameter.JoinConditions(colname), JoinCondition)
 				Else
-					result = New JoinCondition(colname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					result = New JoinCondition(colname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(result)
 				End If
 			Else
@@ -1034,7 +1034,7 @@ Public MustInherit Class _ObraOrcamento
 				If _joinparameter.JoinConditions.ContainsKey(colname) = True Then
 					result = CType(_joinparameter.JoinConditions(colname), JoinCondition)
 				Else
-					result = New JoinCondition(colname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					result = New JoinCondition(colname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(result)
 				End If
 			End If

@@ -1042,7 +1042,7 @@ Public MustInherit Class _ObraParametroProposta
                If Me._joinparameter.JoinConditions.ContainsKey(name) Then
                    condition = Me._joinparameter.JoinConditions.Item(name)
                Else
-                   condition = new JoinCondition(name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   condition = new JoinCondition(name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                    Me._joinparameter.AddJoinCondition(condition)
                End If
                Return condition

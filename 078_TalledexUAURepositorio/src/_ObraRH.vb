@@ -1731,7 +1731,7 @@ Public MustInherit Class _ObraRH
 		If (_joinparameter.JoinConditions.ContainsKey( JoinFieldFrom) = TRUE) Then
 			TearOffJoin = _joinparameter.JoinConditions(JoinFieldFrom)
 		Else
-			TearOffJoin = New JoinCondition( JoinFieldFrom, ColumnParameter,"",WhereParameter.Operand.Equal,FALSE,NOTHING,NOTHING)
+			TearOffJoin = New JoinCondition( JoinFieldFrom, ColumnParameter,"",Operand,FALSE,NOTHING,NOTHING)
 			_joinparameter.AddJoinCondition(TearOffJoin)
 		End If
 		

@@ -456,7 +456,7 @@ Public MustInherit Class _ObraResponsavel
             End If
 
 
-            Dim _columnCondition As JoinCondition = new JoinCondition(strItemName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim _columnCondition As JoinCondition = new JoinCondition(strItemName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(_columnCondition)
             Return _columnCondition
         End Function

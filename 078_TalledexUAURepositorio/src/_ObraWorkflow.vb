@@ -389,7 +389,7 @@ Public MustInherit Class _ObraWorkflow
             If Me._joinparameter.JoinConditions.ContainsKey(strColumn) Then
                 condition = Me._joinparameter.JoinConditions(strColumn)
             Else
-                condition = New JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -208,10 +208,10 @@ Partial Public MustInherit Class _Obras
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				JCondition = _joinparameter.JoinConditions(ColumnName)
 			Else
-				' A new condition is created with the Equal operand, an empty string and False as
+				' A new condition is created with the given operand, an empty string and False as
 				' given here, and it is registered in the shared parameter before it is returned.
 				' From then on, the lookup above finds it.
-				JCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JCondition)
 			End If
 			' The caller gets the stored instance itself. Changes made to it are seen through

@@ -743,7 +743,7 @@ Partial Public MustInherit Class _ObrasConfig
             If Me._joinparameter.JoinConditions.ContainsKey(colToAdd) Then
                 joincon = Me._joinparameter.JoinConditions(colToAdd)
             Else
-                joincon = new JoinCondition(colToAdd, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincon = new JoinCondition(colToAdd, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincon)
             End If
 

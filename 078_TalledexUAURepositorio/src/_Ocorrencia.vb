@@ -886,7 +886,7 @@ Public MustInherit Class _Ocorrencia
 				Return Me._joinparameter.JoinConditions(param)
 			End If
 
-			Dim where As JoinCondition = New JoinCondition(param, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim where As JoinCondition = New JoinCondition(param, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(where)
 			Return where
 		End Function

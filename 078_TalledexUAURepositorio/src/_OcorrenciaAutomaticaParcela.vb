@@ -740,7 +740,7 @@ Public MustInherit Class _OcorrenciaAutomaticaParcela
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 joincondition = Me._joinparameter.JoinConditions(columnName)
             Else
-                joincondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
 

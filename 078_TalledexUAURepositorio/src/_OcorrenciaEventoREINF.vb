@@ -1267,7 +1267,7 @@ Public MustInherit Class _OcorrenciaEventoREINF
 			If _joinparameter.JoinConditions.ContainsKey(foreignKeyName) Then
 				joinCond = _joinparameter.JoinConditions(foreignKeyName)
 			Else
-				joinCond = New JoinCondition(foreignKeyName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCond = New JoinCondition(foreignKeyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCond)
 			End If
 

@@ -1420,7 +1420,7 @@ End If
             If Me._joinparameter.JoinConditions.ContainsKey(FromJoinedAlias)
                 Return Me._joinparameter.JoinConditions(FromJoinedAlias)
             Else
-                Dim join As JoinCondition = New JoinCondition(FromJoinedAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim join As JoinCondition = New JoinCondition(FromJoinedAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
                 Return join
             End If

@@ -545,7 +545,7 @@ Public MustInherit Class _OcorrenciaRestVinc
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				Return _joinparameter.JoinConditions(ColumnName)
 			End If
-			Dim condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(condition)
 			Return condition
 		End Function

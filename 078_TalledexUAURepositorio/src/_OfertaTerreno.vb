@@ -2076,7 +2076,7 @@ Inherits SqlClientEntity
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 result = _joinparameter.JoinConditions(ColumnName)
             Else
-                result = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(result)
             End If
 

@@ -1141,7 +1141,7 @@ Public MustInherit Class _OrcaPlan
             If _joinparameter.JoinConditions.ContainsKey( FromClause ) then
                 JoinC =  _joinparameter.JoinConditions(FromClause)
             Else 
-                JoinC = new JoinCondition( FromClause , ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinC = new JoinCondition( FromClause , ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition( JoinC )
             End If
 

@@ -3919,7 +3919,7 @@ Public MustInherit Class _Orcamento
 			If Me._joinparameter.JoinConditions.ContainsKey(clause) Then
 				whereJoin = Me._joinparameter.JoinConditions(clause)
 			Else
-				whereJoin = New JoinCondition(clause, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				whereJoin = New JoinCondition(clause, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(whereJoin)
 			End If
 

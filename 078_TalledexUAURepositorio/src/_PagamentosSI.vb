@@ -1513,8 +1513,8 @@ Public MustInherit Class _PagamentosSI
 				end if
 
 				Dim jc As JoinCondition
-				' Operand is not passed on here. The condition is always created with Equal.
-				jc = New JoinCondition( fromclause, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' The condition is created with the given operand.
+				jc = New JoinCondition( fromclause, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 
 				Return jc  

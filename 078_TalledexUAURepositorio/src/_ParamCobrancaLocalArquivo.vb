@@ -1016,7 +1016,7 @@ Public MustInherit Class _ParamCobrancaLocalArquivo
         If Me._joinparameter.JoinConditions.ContainsKey(AliasColumn) Then
             jc = Me._joinparameter.JoinConditions(AliasColumn)
         Else
-            jc = New JoinCondition(AliasColumn,ColumnParameter,"",WhereParameter.Operand.Equal,False,Nothing,Nothing)
+            jc = New JoinCondition(AliasColumn,ColumnParameter,"",Operand,False,Nothing,Nothing)
             Me._joinparameter.AddJoinCondition(jc)
         End If
         Return jc

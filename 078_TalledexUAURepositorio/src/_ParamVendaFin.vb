@@ -2035,7 +2035,7 @@ Public Function AddJoinCondition( FromJoinClause As JoinClause, ColumnParameter 
    	If(_joinparameter.JoinConditions.ContainsKey(JoinColumnName)) Then
 		jc = _joinparameter.JoinConditions(JoinColumnName)
 	Else
-    	jc = New JoinCondition(JoinColumnName,ColumnParameter,"", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+    	jc = New JoinCondition(JoinColumnName,ColumnParameter,"", Operand, false, Nothing, Nothing)
 		_joinparameter.AddJoinCondition(jc)
 	End If
 

@@ -296,7 +296,7 @@ Partial Public MustInherit Class _ParametroCobranca
                 ' A new condition is created only on this path and is added to the shared
                 ' JoinParameter before it is returned, so the caller always gets an object
                 ' that is already registered.
-                j = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(j)
             End If
 

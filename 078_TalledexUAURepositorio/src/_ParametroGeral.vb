@@ -1139,7 +1139,7 @@ Public MustInherit Class _ParametroGeral
 			If (Me._joinparameter.JoinConditions.ContainsKey(Key)) Then
 				JCondition = Me._joinparameter.JoinConditions(Key)
 			Else
-				JCondition = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JCondition = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JCondition)
 			End If
 	

@@ -1014,7 +1014,7 @@ Public MustInherit Class _ParametrosProjContrato
             If (_joinparameter.JoinConditions.ContainsKey(thisColumnName)) Then
                 jc = _joinparameter.JoinConditions(thisColumnName)
             Else
-                jc = New JoinCondition(thisColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(thisColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

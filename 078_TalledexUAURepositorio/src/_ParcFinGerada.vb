@@ -1951,7 +1951,7 @@ Public MustInherit Class _ParcFinGerada
 			If _joinparameter.JoinConditions.ContainsKey(from) Then
 				where = _joinparameter.JoinConditions(from)
 			Else
-				where = New JoinCondition(from, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(from, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 

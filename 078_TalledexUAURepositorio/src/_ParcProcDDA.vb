@@ -1092,7 +1092,7 @@ End	Sub
 			If _joinparameter.JoinConditions.ContainsKey( strFromAlias ) Then
 				jcond = _joinparameter.JoinConditions.Item( strFromAlias )
 			Else
-				jcond = New JoinCondition( strFromAlias, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing )
+				jcond = New JoinCondition( strFromAlias, ColumnParameter, "", Operand, false, Nothing, Nothing )
 				_joinparameter.AddJoinCondition( jcond )
 			End If
 

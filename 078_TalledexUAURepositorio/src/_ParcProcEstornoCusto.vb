@@ -1524,7 +1524,7 @@ Public MustInherit Class _ParcProcEstornoCusto
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				where = _joinparameter.JoinConditions.Item(key)
 			Else
-				where = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 

@@ -622,7 +622,7 @@ Partial Public MustInherit Class _ParcProcIntegracao
             Else
 
                 ' New Join Condition to add
-                jcond = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter)
+                jcond = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
 
                 ' Delegate this call to the inner JoinParameter
                 Me._joinparameter.AddJoinCondition(jcond)

@@ -674,7 +674,7 @@ Public MustInherit Class _ParcProcMedicao
             If _joinparameter.JoinConditions.ContainsKey(columnKey) Then
                 condition = _joinparameter.JoinConditions(columnKey)
             Else
-                condition = New JoinCondition(columnKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

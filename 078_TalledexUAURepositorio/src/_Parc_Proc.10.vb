@@ -459,7 +459,7 @@ Partial Public MustInherit Class _Parc_Proc
 			If (Me._joinparameter.JoinConditions.ContainsKey(mLeftColumn)) Then
 				joinCond = Me._joinparameter.JoinConditions(mLeftColumn)
 			Else				
-				joinCond = New Talledex.UAU.DAL.JoinCondition(mLeftColumn, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCond = New Talledex.UAU.DAL.JoinCondition(mLeftColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				' Storing it here is what lets the ContainsKey lookup above find it on the next
 				' call for the same left column.
 				Me._joinparameter.AddJoinCondition(joinCond)

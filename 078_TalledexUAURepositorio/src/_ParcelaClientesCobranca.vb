@@ -1101,7 +1101,7 @@ Public MustInherit Class _ParcelaClientesCobranca
 			' An existing condition under the same key is returned unchanged instead of being
 			' replaced.
 			If Not _joinparameter.JoinConditions.ContainsKey(strColumnName) Then
-				joinCond = new JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCond = new JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCond)
 			Else
 				joinCond = _joinparameter.JoinConditions(strColumnName)

@@ -1338,7 +1338,7 @@ Public MustInherit Class _Parcela_cot
             If (Me._joinparameter.JoinConditions.ContainsKey(toColumn)) Then
                 jc = Me._joinparameter.JoinConditions.Item(toColumn)
             Else
-                jc = New JoinCondition(toColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(toColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

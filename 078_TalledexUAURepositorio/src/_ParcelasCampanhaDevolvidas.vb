@@ -667,7 +667,7 @@ Public MustInherit Class _ParcelasCampanhaDevolvidas
             If Me._joinparameter.JoinConditions.ContainsKey(NamePrefix) Then
                 join = Me._joinparameter.JoinConditions(NamePrefix)
             Else
-                join = New JoinCondition(NamePrefix, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(NamePrefix, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
             Return join

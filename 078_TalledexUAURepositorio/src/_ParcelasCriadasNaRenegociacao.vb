@@ -618,7 +618,7 @@ Public MustInherit Class _ParcelasCriadasNaRenegociacao
                 condition = _joinparameter.JoinConditions(FromField)
             Else
                 'Nao exist, cria
-                condition = New DAL.JoinCondition(FromField, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New DAL.JoinCondition(FromField, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

@@ -1558,7 +1558,7 @@ Public MustInherit Class _ParcelasRelacionadas
             If _joinparameter.JoinConditions.ContainsKey(parameterName) Then
                 Return _joinparameter.JoinConditions(parameterName)
             Else
-                Dim join As New JoinCondition(parameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim join As New JoinCondition(parameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
                 Return join
             End If

@@ -1121,7 +1121,7 @@ Public MustInherit Class _PassoWorkFlowSeq
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 join = Me._joinparameter.JoinConditions.Item(key)
             Else
-                join = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

@@ -1181,7 +1181,7 @@ Public MustInherit Class _PassoWorkflowPendRespostas
             If (Me._joinparameter.JoinConditions.ContainsKey(information)) Then
                 where = CType(Me._joinparameter.JoinConditions(information), JoinCondition)
             Else
-                where = New JoinCondition(information, ColumnParameter, "", WhereParameter.Operand.equal, False, Nothing, Nothing)
+                where = New JoinCondition(information, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
             Return where

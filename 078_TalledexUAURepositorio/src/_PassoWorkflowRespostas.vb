@@ -1339,7 +1339,7 @@ Public MustInherit Class _PassoWorkflowRespostas
             If Me._joinparameter.JoinConditions.ContainsKey(_Key) Then
                 _jc = Me._joinparameter.JoinConditions(_Key)
             Else
-                _jc = New JoinCondition(_Key, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _jc = New JoinCondition(_Key, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_jc)
             End If
             Return _jc

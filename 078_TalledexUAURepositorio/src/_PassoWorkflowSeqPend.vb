@@ -873,7 +873,7 @@ Public MustInherit Class _PassoWorkflowSeqPend
 			Else
 				Dim FromEntityTableAlias As String = ""
 				Dim FromTableAlias As String = Nothing
-				AddJoinCondition = New Talledex.UAU.DAL.JoinCondition(strColumnNameFrom, ColumnParameter, FromEntityTableAlias, Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, FromTableAlias)
+				AddJoinCondition = New Talledex.UAU.DAL.JoinCondition(strColumnNameFrom, ColumnParameter, FromEntityTableAlias, Operand, False, Nothing, FromTableAlias)
 				Me._joinparameter.AddJoinCondition(AddJoinCondition)
 			End If
 

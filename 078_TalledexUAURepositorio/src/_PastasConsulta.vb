@@ -703,7 +703,7 @@ Public MustInherit Class _PastasConsulta
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 cond = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                cond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                cond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(cond)
             End If
 

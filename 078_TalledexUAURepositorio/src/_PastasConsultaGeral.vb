@@ -695,7 +695,7 @@ ByVal IntExt_pcg As Byte) As Boolean
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 ColumnJoinCondition = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                ColumnJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ColumnJoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(ColumnJoinCondition)
             End If
 

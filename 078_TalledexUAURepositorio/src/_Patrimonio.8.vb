@@ -287,7 +287,7 @@ Partial Public MustInherit Class _Patrimonio
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 join = _joinparameter.JoinConditions(ColumnName)
             Else
-                join = New JoinCondition(ColumnName, ColumnParameter)
+                join = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(join)
             End If
 

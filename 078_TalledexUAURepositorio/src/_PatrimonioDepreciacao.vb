@@ -1436,7 +1436,7 @@ Public Class JoinClause
         If (_joinparameter.JoinConditions.ContainsKey(ColumnString)) Then
             cond = _joinparameter.JoinConditions(ColumnString)
         Else
-            cond = New JoinCondition(ColumnString, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            cond = New JoinCondition(ColumnString, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(cond)
         End If
 

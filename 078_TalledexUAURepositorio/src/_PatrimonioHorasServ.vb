@@ -1445,7 +1445,7 @@ End If
 If _joinparameter.JoinConditions.ContainsKey(column) Then
                 j = _joinparameter.JoinConditions(column)
             Else
-                j = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
 	        End If
        

@@ -1455,7 +1455,7 @@ End Sub
                If (Me._joinparameter.JoinConditions.ContainsKey(parameterName)) Then
 			    joinCondition = Me._joinparameter.JoinConditions(parameterName)
 		    Else
-		        joinCondition = new JoinCondition(parameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+		        joinCondition = new JoinCondition(parameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
    		        Me._joinparameter.AddJoinCondition(joinCondition)
 		    End If
 

@@ -2473,7 +2473,7 @@ Public MustInherit Class _PedidosRecebimento
                 AddJoinCondition = Me._joinparameter.JoinConditions(ColumnToJoin)
 
             Else
-                AddJoinCondition = New JoinCondition(ColumnToJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                AddJoinCondition = New JoinCondition(ColumnToJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(AddJoinCondition)
             End If
 

@@ -1996,7 +1996,7 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
 
 
         ''' <summary>
-        ''' Adds or reuses an equality join condition for ColumnParameter. Without
+        ''' Adds or reuses a join condition for ColumnParameter. Without
         ''' FromJoinClause, the key is the bare column name, for example "Num_pen". With one,
         ''' the key is qualified by that clause's alias: alias "P" gives "[P].[Num_pen]".
         ''' </summary>
@@ -2014,7 +2014,7 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
             If _joinparameter.JoinConditions.ContainsKey(JoinFromKey) Then
                 join = _joinparameter.JoinConditions(JoinFromKey)
             Else
-                join = New JoinCondition(JoinFromKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(JoinFromKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
 

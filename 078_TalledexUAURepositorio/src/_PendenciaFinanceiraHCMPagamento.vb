@@ -1600,7 +1600,7 @@ Public MustInherit Class _PendenciaFinanceiraHCMPagamento
            If Me._joinparameter.JoinConditions.ContainsKey(mKey) Then
                jc = Me._joinparameter.JoinConditions.Item(mKey)
            Else
-               jc = New JoinCondition(mKey, ColumnParameter, "", WhereParameter.Operand.Equal, false, nothing, nothing)
+               jc = New JoinCondition(mKey, ColumnParameter, "", Operand, false, nothing, nothing)
                Me._joinparameter.AddJoinCondition(jc)
            End If
            Return jc

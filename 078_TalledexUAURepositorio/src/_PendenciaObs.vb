@@ -1624,7 +1624,7 @@ Public MustInherit Class _PendenciaObs
 			Return _joinparameter.JoinConditions(ParentColumnName)
 		
 		Else
-			Dim c As New JoinCondition(ParentColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+			Dim c As New JoinCondition(ParentColumnName, ColumnParameter, "", Operand, false, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(c)
 			Return c
 		End If

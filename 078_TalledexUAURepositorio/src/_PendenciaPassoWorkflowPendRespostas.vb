@@ -609,7 +609,7 @@ Public MustInherit Class _PendenciaPassoWorkflowPendRespostas
 			If _joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
 				joinCondition = _joinparameter.JoinConditions.Item(fromColumnName)
 			Else
-				joinCondition = New JoinCondition(fromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 

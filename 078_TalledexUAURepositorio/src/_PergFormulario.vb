@@ -998,7 +998,7 @@ Public MustInherit Class _PergFormulario
             If _joinparameter.JoinConditions.ContainsKey(keyName) Then
                 jcparameter = _joinparameter.JoinConditions(keyName)
             Else
-                jcparameter = New JoinCondition(keyName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcparameter = New JoinCondition(keyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jcparameter)
             End If
 

@@ -879,7 +879,7 @@ Private _whereClause As WhereClause = Nothing
 			If _joinparameter.JoinConditions.ContainsKey(fieldname) then
 				objJoinCondition =  _joinparameter.JoinConditions.Item(fieldname)
 			Else
-				objJoinCondition = new Talledex.UAU.DAL.JoinCondition(fieldname, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				objJoinCondition = new Talledex.UAU.DAL.JoinCondition(fieldname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(objJoinCondition)
 			End If
 

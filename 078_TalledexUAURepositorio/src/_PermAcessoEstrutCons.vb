@@ -653,7 +653,7 @@ Public MustInherit Class _PermAcessoEstrutCons
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				jc = _joinparameter.JoinConditions(ColumnName)
 				Else
-				jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 				End If
 			Return jc

@@ -1308,7 +1308,7 @@ Public MustInherit Class _PersoCap
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 jc = Me._joinparameter.JoinConditions(columnName)
             Else
-                jc = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

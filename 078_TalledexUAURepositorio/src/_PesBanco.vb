@@ -1071,7 +1071,7 @@ Public MustInherit Class _PesBanco
             If Me._joinparameter.JoinConditions.ContainsKey(rightColumnUniqueName) Then
                 jc = Me._joinparameter.JoinConditions(rightColumnUniqueName)
             Else
-                jc = New JoinCondition(rightColumnUniqueName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(rightColumnUniqueName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

@@ -2079,7 +2079,7 @@ Public MustInherit Class _PesEndereco
 			If _joinparameter.JoinConditions.ContainsKey(join) Then	
 				jc = _joinparameter.JoinConditions(join)
 			Else 		
-				jc = New JoinCondition(join, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(join, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)		
 			End If
 			

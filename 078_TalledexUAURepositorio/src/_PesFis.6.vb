@@ -521,7 +521,7 @@ Partial Public MustInherit Class _PesFis
             Else
                 ' Reached only for a key not yet present, so this method never stores two
                 ' conditions under one key.
-                JCond = New JoinCondition(orgn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JCond = New JoinCondition(orgn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JCond)
             End If
 

@@ -1099,8 +1099,8 @@ Public MustInherit Class _PesHash
 
 			If Not Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				Dim jc As JoinCondition 
-				' The condition is created with the Equal operand whatever Operand is passed.
-				jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' The condition is created with the Operand passed in.
+				jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc) 
 				Return jc 
 			Else

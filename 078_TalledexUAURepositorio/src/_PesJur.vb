@@ -849,7 +849,7 @@ Public MustInherit Class _PesJur
                     If Me._joinparameter.JoinConditions.ContainsKey(KeyColumnString) Then
                         condition = Me._joinparameter.JoinConditions(KeyColumnString)
                     Else
-                        condition = New JoinCondition(KeyColumnString, ColumnParameter, "")
+                        condition = New JoinCondition(KeyColumnString, ColumnParameter, "", Operand)
 						Me._joinparameter.AddJoinCondition(condition)
 					End If
                     Return condition

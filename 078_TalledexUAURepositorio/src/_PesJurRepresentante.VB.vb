@@ -449,7 +449,7 @@ Public MustInherit Class _PesJurRepresentante
             Else
                 ' Conditions added here carry Nothing as the table name, unlike the per-column
                 ' ones, which name PesJurRepresentante.
-                joincondition = New Talledex.UAU.DAL.JoinCondition(columnAux, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New Talledex.UAU.DAL.JoinCondition(columnAux, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
             Return joincondition

@@ -1407,7 +1407,7 @@ End Class
             End If
             Dim jcondition As JoinCondition
             If Not Me._joinparameter.JoinConditions.ContainsKey(FromField) Then
-                jcondition = new JoinCondition(FromField, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcondition = new JoinCondition(FromField, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	            Me._joinparameter.AddJoinCondition(jcondition)
             Else
                 jcondition = Me._joinparameter.JoinConditions(FromField)

@@ -626,7 +626,7 @@ Public MustInherit Class _PesSGQ
             If _joinparameter.JoinConditions.ContainsKey(ColumnFullName)  Then
                 objJoinCondition = _joinparameter.JoinConditions(ColumnFullName)
             Else
-                objJoinCondition = new JoinCondition (ColumnFullName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objJoinCondition = new JoinCondition (ColumnFullName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objJoinCondition)
             End If
                 

@@ -827,7 +827,7 @@ Public MustInherit Class _PesVenda
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				JoinCondition = Me._joinparameter.JoinConditions.Item(ColumnName)
             Else
-                JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JoinCondition)
 			End If
 			Return JoinCondition

@@ -659,7 +659,7 @@ Public MustInherit Class _PessoaServicoFiscal
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				clause = Me._joinparameter.JoinConditions(columnName)
 			Else
-				clause = New UAU.DAL.JoinCondition(columnName, ColumnParameter)
+				clause = New UAU.DAL.JoinCondition(columnName, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(clause)
 			End If
 			return clause

@@ -1118,7 +1118,7 @@ Public MustInherit Class _PessoasRNE
             Else
                 ' A new condition passes Nothing as its table, unlike the tear-off conditions,
                 ' which name "PessoasRNE".
-                condicao = New JoinCondition(ParameterName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, false, nothing, nothing ) 
+                condicao = New JoinCondition(ParameterName, ColumnParameter, "", Operand, false, nothing, nothing ) 
                 Me._joinparameter.AddJoinCondition(condicao)
             End If
 

@@ -1049,7 +1049,7 @@ Public MustInherit Class _PessoasVinculoHCM
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				joinCondition = Me._joinparameter.JoinConditions(columnName)
 			Else
-				joinCondition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Igual, False, Nothing, Nothing)
+				joinCondition = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCondition)
 			End If
 			Return joinCondition

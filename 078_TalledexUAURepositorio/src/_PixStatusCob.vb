@@ -658,7 +658,7 @@ Public MustInherit Class _PixStatusCob
 			If _joinparameter.JoinConditions.ContainsKey(column) Then
 				[on] = _joinparameter.JoinConditions(column)
 			Else
-				[on] = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				[on] = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition([on])
 			End If
 		

@@ -664,7 +664,7 @@ Partial Public MustInherit Class _PixTransacaoCob
 			Else
 				' A new condition is registered with the join parameter before it is returned,
 				' so the first call for a column both creates and attaches it.
-				condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

@@ -1668,7 +1668,7 @@ Public MustInherit Class _PixTransacaoCobParcelas
             If _joinparameter.JoinConditions.ContainsKey(parameterTrimmedName) Then
                 condition = _joinparameter.JoinConditions.Item(parameterTrimmedName)
             Else
-                condition = New JoinCondition(parameterTrimmedName, ColumnParameter)
+                condition = New JoinCondition(parameterTrimmedName, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -1714,7 +1714,7 @@ Public MustInherit Class _PixTransacaoCobParcelasProposta
 				Dim joinCond As JoinCondition = Me._joinparameter.JoinConditions(ColumnName)
 				Return joinCond
 			Else
-				Dim joinCond As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim joinCond As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCond)
 				Return joinCond
 			End If

@@ -1444,7 +1444,7 @@ Public MustInherit Class _PlanInsumo
             If Me._joinparameter.JoinConditions.ContainsKey(MyColumn) Then
                 Return Me._joinparameter.JoinConditions(MyColumn)
             Else
-                Dim condicao As New JoinCondition(MyColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim condicao As New JoinCondition(MyColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condicao)
                 Return condicao
             End If

@@ -696,7 +696,7 @@ Public MustInherit Class _PlanInsumoPadrao
 			If _joinparameter.JoinConditions.ContainsKey(FullName) Then
 				joinCondition = _joinparameter.JoinConditions(FullName)
 			Else
-				joinCondition = New Talledex.UAU.DAL.JoinCondition(FullName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New Talledex.UAU.DAL.JoinCondition(FullName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 

@@ -1279,7 +1279,7 @@ Private Class MyFields
                 Return _joinparameter.JoinConditions(ColumnName)
             End If
 
-            Dim join_condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter)
+            Dim join_condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
             _joinparameter.AddJoinCondition(join_condition)
             Return join_condition
         End Function

@@ -1054,7 +1054,7 @@ Public MustInherit Class _PlanServ
             If _joinparameter.JoinConditions.ContainsKey(columnNameJoin) Then
                 join = _joinparameter.JoinConditions(columnNameJoin)
             Else
-                join = New JoinCondition(columnNameJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(columnNameJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
 

@@ -2861,7 +2861,7 @@ Public MustInherit Class _PlanTotal
 			If _joinparameter.JoinConditions.ContainsKey(strNomeCampo) Then
 				_join = _joinparameter.JoinConditions(strNomeCampo)
 			Else
-				_join = New JoinCondition(strNomeCampo, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_join = New JoinCondition(strNomeCampo, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(_join)
 			End If
 		

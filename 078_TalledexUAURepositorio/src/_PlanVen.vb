@@ -1174,7 +1174,7 @@ Partial Public MustInherit Class _PlanVen
 			If _joinparameter.JoinConditions.ContainsKey(fromcolumn) Then
 				condition = _joinparameter.JoinConditions(fromcolumn)
 			Else
-				condition = New JoinCondition(fromcolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(fromcolumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 			

@@ -499,10 +499,10 @@ Partial Public MustInherit Class _Planilha
             If _joinparameter.JoinConditions.ContainsKey(name) Then
                 where = _joinparameter.JoinConditions(name)
             Else
-                ' A new condition is built with an empty string and Equal as its third and
+                ' A new condition is built with an empty string and Operand as its third and
                 ' fourth arguments, False as its fifth, and Nothing for the last two. It is
                 ' then added through AddJoinCondition so it lands under the key built above.
-                where = new Talledex.UAU.DAL.JoinCondition(name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = new Talledex.UAU.DAL.JoinCondition(name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
 

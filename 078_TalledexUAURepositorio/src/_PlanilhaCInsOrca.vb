@@ -877,7 +877,7 @@ Public MustInherit Class _PlanilhaCInsOrca
 					' properties pass "PlanilhaCInsOrca" there, but use the same bare-name key.
 					' Whichever path runs first for a column decides which of the two objects is
 					' stored.
-					JC = New Talledex.UAU.DAL.JoinCondition(LeftColumn, ColumnParameter, "", DAL.WhereParameter.Operand.Equals, False, Nothing, Nothing)
+					JC = New Talledex.UAU.DAL.JoinCondition(LeftColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(JC)
 				End If
 					

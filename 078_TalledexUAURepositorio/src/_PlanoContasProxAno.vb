@@ -1197,7 +1197,7 @@ Public MustInherit Class _PlanoContasProxAno
 			If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 				cond = Me._joinparameter.JoinConditions(key)
 			Else
-				cond = new JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				cond = new JoinCondition(key, ColumnParameter, "", Operand, false, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(cond)
 			End If
 

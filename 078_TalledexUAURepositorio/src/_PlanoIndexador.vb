@@ -962,7 +962,7 @@ Public MustInherit Class _PlanoIndexador
 			If (_joinparameter.JoinConditions.ContainsKey(strColumnKey) = True) Then
 				Condition = _joinparameter.JoinConditions(strColumnKey)
 			Else
-				Condition = New JoinCondition(strColumnKey, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False , Nothing, Nothing)
+				Condition = New JoinCondition(strColumnKey, ColumnParameter, "", Operand, False , Nothing, Nothing)
 				_joinparameter.AddJoinCondition(Condition)
 			End If
 

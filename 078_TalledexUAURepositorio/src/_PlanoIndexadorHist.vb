@@ -967,7 +967,7 @@ Public MustInherit Class _PlanoIndexadorHist
 				Return Me._joinparameter.JoinConditions.Item(columnName)
 			End If
 
-			Dim join As JoinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim join As JoinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
 			Me._joinparameter.AddJoinCondition(join)
 

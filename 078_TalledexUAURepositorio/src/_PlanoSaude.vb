@@ -546,7 +546,7 @@ Public MustInherit Class _PlanoSaude
             Else
                 ' Unlike the tear-off properties, this path passes Nothing as the last
                 ' constructor argument rather than "PlanoSaude".
-                Param = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Param = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Param)
             End If
 

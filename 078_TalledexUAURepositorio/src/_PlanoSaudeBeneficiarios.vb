@@ -1003,7 +1003,7 @@ Public MustInherit Class _PlanoSaudeBeneficiarios
                If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                    join = Me._joinparameter.JoinConditions(ColumnName)
                Else
-                   join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                    _joinparameter.AddJoinCondition(join)
                End If
 				

@@ -958,7 +958,7 @@ Public MustInherit Class _PlanoSaudeDescontos
             If (Me._joinparameter.JoinConditions.ContainsKey(referenceText) = True) Then
                 condition = Me._joinparameter.JoinConditions(referenceText)
             Else
-                condition = New JoinCondition(referenceText, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(referenceText, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

@@ -1252,7 +1252,7 @@ Public MustInherit Class _PlanoSaudeFaixas
             If _joinparameter.JoinConditions.ContainsKey( sColumnAlias ) Then
                 JCondition = _joinparameter.JoinConditions(sColumnAlias)
             else	
-            JCondition = New JoinCondition(sColumnAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            JCondition = New JoinCondition(sColumnAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(JCondition)
             End If
 		    

@@ -1128,7 +1128,7 @@ Public MustInherit Class _PlanoSaudeProvDesc
 			If _joinparameter.JoinConditions.ContainsKey(strColumn) Then
 				who = _joinparameter.JoinConditions.Item(strColumn)
 			Else
-				who = New JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				who = New JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(who)
 			End If
 			

@@ -515,7 +515,7 @@ Public MustInherit Class _PlanoSaudeTransferencia
             If _joinparameter.JoinConditions.ContainsKey(JoinCondName) Then
                 JoinCond = _joinparameter.JoinConditions.Item(JoinCondName)
             Else
-                JoinCond = New JoinCondition(JoinCondName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(JoinCondName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCond)
             End If
             Return JoinCond

@@ -1508,7 +1508,7 @@ Public MustInherit Class _PlantTotalDePara
             If Me._joinparameter.JoinConditions.ContainsKey(strColumnName) Then
                 condition = Me._joinparameter.JoinConditions(strColumnName)
             Else
-                condition = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

@@ -2099,7 +2099,7 @@ Public MustInherit Class _PrdSrv
                 Return _joinparameter.JoinConditions(connumcoluna)
             Else
                 ' The table argument is Nothing here, whereas the tear-offs pass "PrdSrv".
-                Dim where As JoinCondition = New JoinCondition(connumcoluna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim where As JoinCondition = New JoinCondition(connumcoluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
                 Return where
             End If

@@ -1484,7 +1484,7 @@ Public MustInherit Class _PrecoMeta
 			Return Me._joinparameter.JoinConditions(columnName)
 		End If				
 		
-		Dim JWhere As New JoinCondition(columnName, ColumnParameter)
+		Dim JWhere As New JoinCondition(columnName, ColumnParameter, Nothing, Operand)
 		Me._joinparameter.AddJoinCondition(JWhere)
 		Return JWhere
 

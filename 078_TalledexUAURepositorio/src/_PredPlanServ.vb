@@ -775,7 +775,7 @@ Public MustInherit Class _PredPlanServ
 			If _joinparameter.JoinConditions.ContainsKey(column) Then
 				where1 = _joinparameter.JoinConditions(column)
 			Else
-				where1 = new JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where1 = new JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where1)
 			End If
 

@@ -970,7 +970,7 @@ Public MustInherit Class _PredPlanServOrcaGe
                 joc = CType(Me._joinparameter.JoinConditions.Item(JoinColumnName),JoinCondition)
                 
             Else
-                joc = New JoinCondition(JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joc = New JoinCondition(JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joc)
                 
             End If

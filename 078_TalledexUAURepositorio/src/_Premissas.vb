@@ -1183,7 +1183,7 @@ Public MustInherit Class _Premissas
 
                 ' A new condition is stored in the join parameter, so it is still there after
                 ' this wrapper is discarded.
-                joinCond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 

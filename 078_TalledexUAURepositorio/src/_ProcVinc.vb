@@ -1693,7 +1693,7 @@ Public MustInherit Class _ProcVinc
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 objJoinCondition = _joinparameter.JoinConditions(columnName)
             Else
-                objJoinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objJoinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objJoinCondition)
             End If
             Return objJoinCondition

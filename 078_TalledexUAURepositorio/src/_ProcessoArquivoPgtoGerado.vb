@@ -2667,9 +2667,9 @@ Public MustInherit Class _ProcessoArquivoPgtoGerado
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				jc = _joinparameter.JoinConditions.Item(columnName)
 			Else
-				' New conditions are created with the Equal operand, an empty string and no table
+				' New conditions are created with the given operand, an empty string and no table
 				' name.
-				jc = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -939,9 +939,9 @@ Public MustInherit Class _ProcessoESocial
                 Return _joinparameter.JoinConditions(ColumnName)
             Else
                 ' The new condition is created with an empty string and with
-                ' WhereParameter.Operand.Equal, and the dictionary takes ownership of it
+                ' the given operand, and the dictionary takes ownership of it
                 ' through AddJoinCondition.
-                Dim _join As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim _join As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(_join)
                 Return _join
             End If

@@ -1179,7 +1179,7 @@ Public MustInherit Class _ProdutoContrato
             If _joinparameter.JoinConditions.ContainsKey(column) Then
                 join = _joinparameter.JoinConditions(column)
             Else
-                join = new JoinCondition(column, ColumnParameter, "", Dal.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = new JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
             Return join

@@ -1192,7 +1192,7 @@ Public MustInherit Class _Profissao
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = _joinparameter.JoinConditions(columnName)
             Else
-                condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -961,7 +961,7 @@ Public MustInherit Class _Programas
                 condition = Me._joinparameter.JoinConditions(fromColumn)
                 Return condition
             Else
-                condition = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
             End If
 
             Me._joinparameter.AddJoinCondition(condition)

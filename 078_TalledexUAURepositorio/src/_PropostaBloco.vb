@@ -982,7 +982,7 @@ Public MustInherit Class _PropostaBloco
 			if _joinparameter.JoinConditions.ContainsKey(lColumnName) Then
 				result = _joinparameter.JoinConditions(lColumnName)
 			else
-			    result = New JoinCondition(lColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing) 
+			    result = New JoinCondition(lColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing) 
 				_joinparameter.AddJoinCondition( result )
 			End If
 			

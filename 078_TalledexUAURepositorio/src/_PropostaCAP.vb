@@ -595,7 +595,7 @@ Public MustInherit Class _PropostaCAP
                If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                    join = _joinparameter.JoinConditions(ColumnName)
                Else
-                   join = New JoinCondition(ColumnName, ColumnParameter,"",WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                   join = New JoinCondition(ColumnName, ColumnParameter,"",Operand, False, Nothing, Nothing)
                    _joinparameter.AddJoinCondition(join)
                End If
 

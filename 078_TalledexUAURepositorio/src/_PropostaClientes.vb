@@ -758,7 +758,7 @@ Public MustInherit Class _PropostaClientes
 
             Else
 
-                jCond = New JoinCondition(key, ColumnParameter)
+                jCond = New JoinCondition(key, ColumnParameter, Nothing, Operand)
                 _joinparameter.AddJoinCondition(jCond)
 
             End If

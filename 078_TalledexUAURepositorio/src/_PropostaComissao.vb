@@ -2354,7 +2354,7 @@ Public MustInherit Class _PropostaComissao
             If _joinparameter.JoinConditions.ContainsKey(tableName) Then
                 condition = _joinparameter.JoinConditions(tableName)
             Else
-                condition = New JoinCondition(tableName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(tableName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -1248,7 +1248,7 @@ End Property
 
             Dim jCond as JoinCondition 
             If Not _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
-                jCond = new JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jCond = new JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jCond)
             Else 
                 jCond = _joinparameter.JoinConditions(FromColumnName)

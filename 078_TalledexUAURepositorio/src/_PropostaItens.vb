@@ -1565,7 +1565,7 @@ Public MustInherit Class _PropostaItens
 
         ''' <summary>
         ''' Registers or reuses a condition on the given source column. A new condition is
-        ''' created with the EQ operand.
+        ''' created with the given operand.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             ' Without a source clause the bare column name is used. Otherwise the name is
@@ -1580,7 +1580,7 @@ Public MustInherit Class _PropostaItens
             If Me._joinparameter.JoinConditions.ContainsKey(fromcolumn) Then
                 jc = Me._joinparameter.JoinConditions(fromcolumn)
             Else
-                jc = New JoinCondition(fromcolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromcolumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

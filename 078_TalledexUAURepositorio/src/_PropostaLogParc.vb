@@ -2576,7 +2576,7 @@ Public MustInherit Class _PropostaLogParc
 			If Me._joinparameter.JoinConditions.ContainsKey(strColumn) Then
 				Return Me._joinparameter.JoinConditions(strColumn)
 			Else
-				Dim c As DAL.JoinCondition = New DAL.JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim c As DAL.JoinCondition = New DAL.JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
 				Me._joinparameter.AddJoinCondition(c)
 				Return c

@@ -490,7 +490,7 @@ Partial Public MustInherit Class _PropostaParcela
 				If _joinparameter.JoinConditions.ContainsKey(JoinConditionColumnName) then 
 					Condition = _joinparameter.JoinConditions.Item(JoinConditionColumnName)
 				Else
-					Condition = new JoinCondition(JoinConditionColumnName,ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					Condition = new JoinCondition(JoinConditionColumnName,ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(Condition)
 				End If
 				Return Condition

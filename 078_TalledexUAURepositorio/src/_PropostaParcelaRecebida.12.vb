@@ -387,7 +387,7 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
 
             ' New conditions are stored under the same key that was checked above, so the
             ' lookup finds them on the next call.
-            Dim condition As JoinCondition = New JoinCondition(COLUMN1, ColumnParameter)
+            Dim condition As JoinCondition = New JoinCondition(COLUMN1, ColumnParameter, Nothing, Operand)
             ' Adding the condition here is what makes it part of the generated join.
             Me._joinparameter.AddJoinCondition(condition)
             ' The caller receives the stored instance, so later changes to it reach the join.

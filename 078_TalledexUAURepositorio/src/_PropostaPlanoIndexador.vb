@@ -658,8 +658,8 @@ Public MustInherit Class _PropostaPlanoIndexador
 
             Else
 
-                ' New conditions are always created with the Equal operand.
-                joinCondig = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions are created with the given operand.
+                joinCondig = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(joinCondig)
 

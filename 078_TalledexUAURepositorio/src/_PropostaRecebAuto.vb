@@ -2461,7 +2461,7 @@ Public MustInherit Class _PropostaRecebAuto
 				if Me._joinparameter.JoinConditions.ContainsKey(ColumnName) then
 					Return Me._joinparameter.JoinConditions(ColumnName)
 				Else
-					Dim jc as JoinCondition = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					Dim jc as JoinCondition = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(jc)
 					Return jc
 				end if

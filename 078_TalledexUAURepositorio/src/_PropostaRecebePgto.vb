@@ -1204,7 +1204,7 @@ Public MustInherit Class _PropostaRecebePgto
 			' An existing condition with the same column text is returned instead of being
 			' added again.
 			If (Not _joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
-			    where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			    where = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
    		    Else
 	   		   where = _joinparameter.JoinConditions(ColumnName)

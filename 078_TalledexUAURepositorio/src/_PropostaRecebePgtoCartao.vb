@@ -1415,8 +1415,8 @@ Public MustInherit Class _PropostaRecebePgtoCartao
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				condition = _joinparameter.JoinConditions(columnName)
 			Else
-				' New conditions are always created with the Equal operand.
-				condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' New conditions are created with the given operand.
+				condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

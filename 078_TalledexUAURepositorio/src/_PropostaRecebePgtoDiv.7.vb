@@ -354,7 +354,7 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
 				If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 					jc = _joinparameter.JoinConditions.Item(ColumnName)
 				Else
-					jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					' The condition is registered before it is returned. Later lookups under the
 					' same key then find this object rather than creating another.
 					_joinparameter.AddJoinCondition(jc)

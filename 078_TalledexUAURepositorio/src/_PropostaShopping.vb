@@ -648,7 +648,7 @@ Public MustInherit Class _PropostaShopping
             If (_joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
                 JoinCond = _joinparameter.JoinConditions(ColumnName)
             Else
-                JoinCond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCond)
             End If
 

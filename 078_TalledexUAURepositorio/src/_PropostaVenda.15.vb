@@ -204,7 +204,7 @@ Partial Public MustInherit Class _PropostaVenda
 
                 ' The new condition keeps the same name that was used as the lookup key. Later
                 ' calls that build the same name will then find it.
-                Dim joincondition As JoinCondition = New JoinCondition(name, ColumnParameter)
+                Dim joincondition As JoinCondition = New JoinCondition(name, ColumnParameter, Nothing, Operand)
                 ' The condition is added through the JoinParameter rather than straight into
                 ' the JoinConditions dictionary. It is then visible to ContainsKey on the next
                 ' call.

@@ -1165,7 +1165,7 @@ Public Class JoinClause
 		If Me._joinparameter.JoinConditions.ContainsKey(columnname) Then
 			join = Me._joinparameter.JoinConditions.Item(columnname)
 		Else
-			join = New JoinCondition(columnname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			join = New JoinCondition(columnname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(join)
 		End If
 

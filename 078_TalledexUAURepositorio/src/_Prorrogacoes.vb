@@ -1170,7 +1170,7 @@ Public Sub New(ByVal JParameter As JoinParameter)
 			If Me._joinparameter.JoinConditions.ContainsKey(conditionColumn) Then
 				condition = Me._joinparameter.JoinConditions.Item( conditionColumn )
 			Else
-				condition = New JoinCondition(conditionColumn, ColumnParameter)
+				condition = New JoinCondition(conditionColumn, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

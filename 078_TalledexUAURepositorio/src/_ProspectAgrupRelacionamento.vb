@@ -1014,7 +1014,7 @@ Public MustInherit Class _ProspectAgrupRelacionamento
 			Else
 			
 				' Join condition
-				join = New JoinCondition(Column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(Column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 			

@@ -1299,7 +1299,7 @@ Public MustInherit Class _ProspectDependente
             If Me._joinparameter.JoinConditions.ContainsKey(sColumnName) Then
                 oJc = Me._joinparameter.JoinConditions.Item(sColumnName)
             Else
-                oJc = New JoinCondition(sColumnName, ColumnParameter)
+                oJc = New JoinCondition(sColumnName, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(oJc)
             End If
 

@@ -2390,7 +2390,7 @@ Public MustInherit Class _ProspectFis
             If Me._joinparameter.JoinConditions.ContainsKey(FieldName) Then
                 where = Me._joinparameter.JoinConditions(FieldName)
             Else
-                where = New JoinCondition(FieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(FieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             end if
 			

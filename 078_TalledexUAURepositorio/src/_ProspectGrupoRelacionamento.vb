@@ -1295,7 +1295,7 @@ End sub
 			If _joinparameter.JoinConditions.ContainsKey(condKey) Then
 				jc = _joinparameter.JoinConditions(condKey)
 			Else
-				jc = New Talledex.UAU.DAL.JoinCondition(condKey, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New Talledex.UAU.DAL.JoinCondition(condKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc		

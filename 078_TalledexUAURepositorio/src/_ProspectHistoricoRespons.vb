@@ -729,7 +729,7 @@ Public MustInherit Class _ProspectHistoricoRespons
             If Me._joinparameter.JoinConditions.ContainsKey(columnParameterName) Then
                 condition = Me._joinparameter.JoinConditions(columnParameterName)
             Else
-                condition = New JoinCondition(columnParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

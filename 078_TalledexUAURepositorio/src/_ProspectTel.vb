@@ -880,8 +880,8 @@ Public MustInherit Class _ProspectTel
 		''' <summary>
 		''' With no FromJoinClause the key is the bare column name. Otherwise it is
 		''' "[alias].[column]", for example "[T].[Fone_ptl]". Keys in these two forms never collide,
-		''' and a repeated call with the same key returns the existing condition. Operand is not
-		''' used when a condition is created; new conditions are built with Equal.
+		''' and a repeated call with the same key returns the existing condition. New conditions
+		''' are built with Operand, Equal by default.
 		''' </summary>
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
@@ -897,7 +897,7 @@ Public MustInherit Class _ProspectTel
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				j = _joinparameter.JoinConditions(ColumnName)
 			Else
-				j = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				j = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(j)
 			End If
 

@@ -2363,7 +2363,7 @@ End Function
             Else
                 ' Unlike the TearOff conditions, this one carries no table name; the column text
                 ' built above is all that identifies it.
-                where = New JoinCondition(Coluna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(Coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
 

@@ -1674,7 +1674,7 @@ Public MustInherit Class _ProvDescCalcMes
           ji = _joinparameter.JoinConditions(FromAlias)
         
         Else
-          ji = new JoinCondition(FromAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+          ji = new JoinCondition(FromAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
           _joinparameter.AddJoinCondition(ji)
         End If
         

@@ -178,7 +178,7 @@ Partial Public MustInherit Class _ProvDescEmp
 			' ColumnParameter passed on this call is not applied to it, so the first
 			' registration for a key stands.
 			IF Not Me._joinparameter.JoinConditions.ContainsKey(ColumnFromName) Then 
-				JC = New JoinCondition(ColumnFromName, ColumnParameter)
+				JC = New JoinCondition(ColumnFromName, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(JC)
 			Else
 				JC = Me._joinparameter.JoinConditions.Item(ColumnFromName)

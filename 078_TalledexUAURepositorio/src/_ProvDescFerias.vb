@@ -1561,7 +1561,7 @@ Public MustInherit Class _ProvDescFerias
                 Return _joinparameter.JoinConditions.Item(JoinKeyName)
             End If
             
-            Dim joinCondition As JoinCondition = New JoinCondition(JoinKeyName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim joinCondition As JoinCondition = New JoinCondition(JoinKeyName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(joinCondition) 
                     
             Return joinCondition

@@ -1209,7 +1209,7 @@ Public MustInherit Class _ProvDescFeriasDetalhe
             If Me._joinparameter.JoinConditions.ContainsKey(fromColumn) Then
                 joinCondition = Me._joinparameter.JoinConditions(fromColumn)
             Else
-                joinCondition = new JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = new JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
             End If
 

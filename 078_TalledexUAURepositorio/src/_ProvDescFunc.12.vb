@@ -490,7 +490,7 @@ Partial Public MustInherit Class _ProvDescFunc
 			Else
 				' A new condition is registered on this clause's JoinParameter, so a later call
 				' that builds the same column text finds it through ContainsKey.
-				_where = New JoinCondition(coluna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_where = New JoinCondition(coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(_where)
 			End If
 

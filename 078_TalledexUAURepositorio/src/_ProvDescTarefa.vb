@@ -1059,7 +1059,7 @@ Public MustInherit Class _ProvDescTarefa
             If _joinparameter.JoinConditions.ContainsKey(strBaseColumnName) Then
                 where = _joinparameter.JoinConditions.Item(strBaseColumnName)
             Else
-                where = New JoinCondition(strBaseColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(strBaseColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(where)
             End If
 

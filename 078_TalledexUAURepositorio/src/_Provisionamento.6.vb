@@ -207,7 +207,7 @@ Inherits SqlClientEntity
 			Else
 				' A condition created here carries Nothing as its table name, unlike the ones
 				' the TearOff properties create, which pass "Provisionamento".
-				Condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(Condition)
 			End If
 			Return Condition

@@ -685,7 +685,7 @@ Public MustInherit Class _QuadroHorarioEmp
             If Me._joinparameter.JoinConditions.ContainsKey(strFrom) Then
                 FromPredicateJoinCondition = Me._joinparameter.JoinConditions(strFrom)
             Else
-                FromPredicateJoinCondition = new JoinCondition(strFrom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                FromPredicateJoinCondition = new JoinCondition(strFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(FromPredicateJoinCondition)
             End If
 

@@ -1011,7 +1011,7 @@ Public MustInherit Class _Questionario
 			If Me._joinparameter.JoinConditions.ContainsKey(parentColumnName) Then
 				joinCond =  Me._joinparameter.JoinConditions.Item(parentColumnName)
 			Else
-				joinCond =  New JoinCondition(parentColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCond =  New JoinCondition(parentColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCond)
 			End If
 			Return joinCond

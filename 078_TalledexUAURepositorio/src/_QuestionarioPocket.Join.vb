@@ -69,7 +69,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 					condition = Me._joinparameter.JoinConditions.Item(columnName)
 				Else
-					condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(condition)
 				End If
 

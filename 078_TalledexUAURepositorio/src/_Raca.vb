@@ -822,7 +822,7 @@ Public MustInherit Class _Raca
 			If _joinparameter.JoinConditions.ContainsKey(index) Then
 				join = _joinparameter.JoinConditions(index)
 			Else
-				join = New JoinCondition(index, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(index, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 			Return join

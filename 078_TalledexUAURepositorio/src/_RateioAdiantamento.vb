@@ -1604,7 +1604,7 @@ Public MustInherit Class _RateioAdiantamento
 					Jc = Me._joinparameter.JoinConditions.Item(ColumnName)
 			Else
 					
-					Jc = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					Jc = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(Jc)
 			End If	
 			Return Jc	

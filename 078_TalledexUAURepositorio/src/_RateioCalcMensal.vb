@@ -2857,9 +2857,8 @@ Public MustInherit Class _RateioCalcMensal
                 Return _joinparameter.JoinConditions(ColumnName)
             Else
 
-                ' The new condition is always created with Operand.Equal and no table name,
-                ' whatever Operand argument was passed in.
-                Dim _joinCondition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' The new condition is created with the given operand and no table name.
+                Dim _joinCondition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(_joinCondition)
 

@@ -2275,7 +2275,7 @@ Public MustInherit Class _RateioDecTerc
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Join = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                Join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Join)
             End If
 

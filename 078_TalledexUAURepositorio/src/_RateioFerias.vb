@@ -1285,7 +1285,7 @@ Public MustInherit Class _RateioFerias
 			if Me._joinparameter.JoinConditions.ContainsKey(fieldName) Then
 				jc = Me._joinparameter.JoinConditions(fieldName)
 			Else 
-				jc = New JoinCondition(fieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)            
+				jc = New JoinCondition(fieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)            
 				Me._joinparameter.AddJoinCondition(jc)
 			End If	
 		

@@ -3139,8 +3139,8 @@ Public MustInherit Class _RateioRescisao
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = Me._joinparameter.JoinConditions(columnName)
             Else
-                ' New conditions start as equality with no table name.
-                condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions start with the given operand and no table name.
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
             Return condition

@@ -845,7 +845,7 @@ End Class
 		If Me._joinparameter.JoinConditions.ContainsKey(Columnkey) Then
 			where = Me._joinparameter.JoinConditions.Item(Columnkey)
 		Else
-			where = New JoinCondition(Columnkey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			where = New JoinCondition(Columnkey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(where)
 		End If
 

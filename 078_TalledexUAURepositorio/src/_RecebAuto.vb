@@ -2180,8 +2180,8 @@ End Class
 			If _joinparameter.JoinConditions.ContainsKey(columnName) Then
 				cond = _joinparameter.JoinConditions(columnName)
 			Else
-				' New conditions here are created with Operand.Equal.
-				cond = New JoinCondition(columnName, ColumnParameter , "" , WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' New conditions here are created with the given operand.
+				cond = New JoinCondition(columnName, ColumnParameter , "" , Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(cond)
 			End If
 

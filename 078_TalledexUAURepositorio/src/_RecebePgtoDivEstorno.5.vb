@@ -81,7 +81,7 @@ Partial Public MustInherit Class _RecebePgtoDivEstorno
             Else
                 ' Unlike the TearOff properties, the last argument here is Nothing rather than
                 ' the table name.
-                _condition = New JoinCondition(_columnName, ColumnParameter, "", WhereParameter.Operand.Eq, False, Nothing, Nothing)
+                _condition = New JoinCondition(_columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_condition)
             End If
 

@@ -358,7 +358,7 @@ Partial Public MustInherit Class _Recebidas
             If Me._joinparameter.JoinConditions.ContainsKey(FromColumnExpression) Then
                 condition = Me._joinparameter.JoinConditions(FromColumnExpression)
             Else
-                condition = New JoinCondition(FromColumnExpression, ColumnParameter)
+                condition = New JoinCondition(FromColumnExpression, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

@@ -693,7 +693,7 @@ Partial Public MustInherit Class _RecebidasPontuacaoCampanha
             If Me._joinparameter.JoinConditions.ContainsKey(column) = True Then
                 where = Me._joinparameter.JoinConditions(column)
             Else
-                where = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                where = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
 

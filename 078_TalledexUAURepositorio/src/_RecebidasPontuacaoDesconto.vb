@@ -1297,7 +1297,7 @@ Public MustInherit Class _RecebidasPontuacaoDesconto
 
             ' When the key already exists, the stored condition is returned unchanged.
             If Not Me._joinparameter.JoinConditions.ContainsKey(fromComplete) Then
-                joincond = New Talledex.UAU.DAL.JoinCondition(fromComplete, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincond = New Talledex.UAU.DAL.JoinCondition(fromComplete, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincond)
             Else
                 joincond = Me._joinparameter.JoinConditions.Item(fromComplete)

@@ -510,7 +510,7 @@ Public MustInherit Class _RecebimentoAssociativoExtrato
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condicao = _joinparameter.JoinConditions.Item(columnName)
             Else
-                condicao = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condicao = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If
 

@@ -2288,7 +2288,7 @@ Public MustInherit Class _ReconhecimentoControleFinanceiro
 			Else
 				' New conditions here use the key as their column text and pass Nothing as the
 				' table name. The TearOff ones pass "ReconhecimentoControleFinanceiro".
-				condition = New JoinCondition(columnKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(columnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

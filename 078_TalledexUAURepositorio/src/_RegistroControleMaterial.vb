@@ -2722,7 +2722,7 @@ Partial Public MustInherit Class _RegistroControleMaterial
            If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                join = Me._joinparameter.JoinConditions(key)
            Else
-               join = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                _joinparameter.AddJoinCondition(join)
            End If
 

@@ -2238,7 +2238,7 @@ Public MustInherit Class _RegistroControleServico
                 Return Me._joinparameter.JoinConditions(ColumnName)
             End If
 
-            Dim join As New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim join As New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
             Me._joinparameter.AddJoinCondition(join)
 

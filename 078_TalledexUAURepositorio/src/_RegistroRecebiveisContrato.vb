@@ -854,7 +854,7 @@ Public MustInherit Class _RegistroRecebiveisContrato
 
                 ' Unlike the tear-offs, no table name is passed; the column name itself carries
                 ' the alias when one is given.
-                _join = New JoinCondition(ColumnFullname, ColumnParameter, "", Global.Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _join = New JoinCondition(ColumnFullname, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_join)
             
             End If

@@ -1710,7 +1710,7 @@ Public MustInherit Class _RegistroRecebiveisDomicilioBancario
 		End Sub
 		
 		''' <summary>
-		''' The Operand argument is accepted here, but new conditions are created with Equal.
+		''' New conditions are created with the Operand argument, Equal by default.
 		''' </summary>
 		Public Function AddJoinCondition ( FromJoinClause As JoinClause,
 								ColumnParameter As Parameter,
@@ -1732,7 +1732,7 @@ Public MustInherit Class _RegistroRecebiveisDomicilioBancario
 			If _joinparameter.JoinConditions.ContainsKey( columnName ) Then
 				where = _joinparameter.JoinConditions( columnName )
 			Else
-				where = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition( where )
 			End If
 	

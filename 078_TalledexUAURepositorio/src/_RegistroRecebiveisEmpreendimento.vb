@@ -1653,7 +1653,7 @@ End Function
 
             Else
                 objetoJoinCondition = Nothing
-                objetoJoinCondition = new JoinCondition(keyComplete, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objetoJoinCondition = new JoinCondition(keyComplete, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(objetoJoinCondition)
 
             End If

@@ -951,7 +951,7 @@ Public MustInherit Class _RegistroRecebiveisMutuario
 			If _joinparameter.JoinConditions.ContainsKey (ColumnName) Then
 				newJC = _joinparameter.JoinConditions (ColumnName)
 			Else
-				newJC = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				newJC = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(newJC)
 			End If
 

@@ -706,7 +706,7 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				where = _joinparameter.JoinConditions(ColumnName)
 			Else
-				where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 

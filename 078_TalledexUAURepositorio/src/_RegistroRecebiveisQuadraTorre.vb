@@ -1446,7 +1446,7 @@ Public MustInherit Class _RegistroRecebiveisQuadraTorre
                 Return Me._joinparameter.JoinConditions(FromColumn )
             End If            
             
-            Dim tmp As New JoinCondition( FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            Dim tmp As New JoinCondition( FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition( tmp )
             
             Return tmp

@@ -1170,7 +1170,7 @@ Partial Public MustInherit Class _RegistroRecebiveisVinculoContratoMutuario
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				condition = _joinparameter.JoinConditions(ColumnName)
 			Else
-				condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 		

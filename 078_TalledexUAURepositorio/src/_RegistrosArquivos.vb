@@ -1425,7 +1425,7 @@ End If
 If _joinparameter.JoinConditions.ContainsKey(colName) Then
 	where = _joinparameter.JoinConditions(colName)
 Else
-	where = new JoinCondition(colName,ColumnParameter,  "", WhereParameter.Operand.Equal,False,Nothing,Nothing)
+	where = new JoinCondition(colName,ColumnParameter,  "", Operand,False,Nothing,Nothing)
 	_joinparameter.AddJoinCondition(where)
 End If
 Return where

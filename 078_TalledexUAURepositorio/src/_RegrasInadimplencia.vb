@@ -1026,7 +1026,7 @@ Public MustInherit Class _RegrasInadimplencia
 			' An existing condition for the same key is returned as it is. A different Operand
 			' passed on a later call does not replace the first one.
 			If Not Me._joinparameter.JoinConditions.ContainsKey(columnNameFromJoin) Then
-				joinCond = New JoinCondition(columnNameFromJoin, ColumnParameter)
+				joinCond = New JoinCondition(columnNameFromJoin, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(joinCond)
 			Else
 				joinCond = Me._joinparameter.JoinConditions(columnNameFromJoin)

@@ -1322,7 +1322,7 @@ Public MustInherit Class _RegrasInadimplenciaConfig
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				jc = _joinparameter.JoinConditions(key)
 			Else
-				jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc

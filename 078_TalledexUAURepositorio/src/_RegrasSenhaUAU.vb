@@ -1171,7 +1171,7 @@ Public MustInherit Class _RegrasSenhaUAU
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 jcond = Me._joinparameter.JoinConditions.Item(ColumnName)
             Else
-                jcond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jcond)
             End If
 

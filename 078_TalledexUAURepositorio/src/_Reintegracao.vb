@@ -1675,7 +1675,7 @@ Public MustInherit Class _Reintegracao
 				If Me._joinparameter.JoinConditions.ContainsKey(joinConditionKey) Then
 					retorno = Me._joinparameter.JoinConditions.Item(joinConditionKey)
 				Else
-					retorno = New Talledex.UAU.DAL.JoinCondition(joinConditionKey, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					retorno = New Talledex.UAU.DAL.JoinCondition(joinConditionKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(retorno)
 				End If
 				

@@ -1222,7 +1222,7 @@ Public MustInherit Class _RelAdmObraProc
         End Sub
 
         ''' <summary>
-        ''' The condition is created with Equal_ and with ColumnParameter as its value parameter. An
+        ''' The condition is created with Operand and with ColumnParameter as its value parameter. An
         ''' existing condition for the same column text is returned unchanged.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -1243,7 +1243,7 @@ Public MustInherit Class _RelAdmObraProc
             If Me._joinparameter.JoinConditions.ContainsKey(Col) Then
                 jc = Me._joinparameter.JoinConditions(Col)
             Else
-                jc = New JoinCondition(Col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(Col, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc

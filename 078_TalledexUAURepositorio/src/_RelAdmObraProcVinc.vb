@@ -1180,7 +1180,7 @@ Public MustInherit Class _RelAdmObraProcVinc
 		If _joinparameter.JoinConditions.ContainsKey(str) Then
 			_Join = CType(_joinparameter.JoinConditions(str), JoinCondition)
 		Else
-			_Join = New JoinCondition(str, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			_Join = New JoinCondition(str, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(_Join)
 		End If
 		Return _Join

@@ -899,7 +899,7 @@ Public Class AggregateClause
 			If _joinparameter.JoinConditions.ContainsKey(column) Then
 			   csRs = _joinparameter.JoinConditions(column)
 			Else					
-			   csRs = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			   csRs = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			   _joinparameter.AddJoinCondition(csRs)
 			End If
 

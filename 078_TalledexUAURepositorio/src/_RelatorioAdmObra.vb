@@ -2205,7 +2205,7 @@ Public Class JoinClause
             join = _joinparameter.JoinConditions(ColumnName)
             
         Else
-            join = New JoinCondition(ColumnName, ColumnParameter,  String.Empty, WhereParameter.Operand.Equal , False, Nothing, Nothing)
+            join = New JoinCondition(ColumnName, ColumnParameter,  String.Empty, Operand , False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(join)
             
         End If

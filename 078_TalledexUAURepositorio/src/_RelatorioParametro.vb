@@ -1215,7 +1215,7 @@ Public MustInherit Class _RelatorioParametro
             If _joinparameter.JoinConditions.ContainsKey(OrigColumn) Then
                 jc = _joinparameter.JoinConditions(OrigColumn)
             Else
-                jc = New JoinCondition(OrigColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(OrigColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -994,7 +994,7 @@ Public MustInherit Class _RelatorioParametroUsuario
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnFrom) = True then
                 joincondition = Me._joinparameter.JoinConditions(ColumnFrom)
             Else
-                joincondition = New JoinCondition(ColumnFrom, ColumnParameter,"",WhereParameter.Operand.Equal, false, Nothing, Nothing)
+                joincondition = New JoinCondition(ColumnFrom, ColumnParameter,"",Operand, false, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
             Return joincondition

@@ -1155,7 +1155,7 @@ Inherits SqlClientEntity
             if _joinparameter.JoinConditions.ContainsKey(columnJoin) then
                 return _joinparameter.JoinConditions(columnJoin)
             Else
-                Dim join As JoinCondition = New JoinCondition(columnJoin,ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim join As JoinCondition = New JoinCondition(columnJoin,ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
                 Return join
             End IF 

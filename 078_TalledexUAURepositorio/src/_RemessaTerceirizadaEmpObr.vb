@@ -621,7 +621,7 @@ Public MustInherit Class _RemessaTerceirizadaEmpObr
 			If Me._joinparameter.JoinConditions.ContainsKey(fromTable) Then
 				cond = Me._joinparameter.JoinConditions(fromTable)
 			Else
-				cond = New JoinCondition(fromTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				cond = New JoinCondition(fromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(cond)
 			End If
 

@@ -1262,9 +1262,9 @@ Public MustInherit Class _RequisicaoEstoqueMob
             If _joinparameter.JoinConditions.ContainsKey(CKey) Then 
                 JoinCond =   _joinparameter.JoinConditions(Ckey)
             Else
-                ' A new condition is created with the Equals operand and stored in the
+                ' A new condition is created with the given operand and stored in the
                 ' JoinParameter under CKey.
-                JoinCond = New JoinCondition(CKey, ColumnParameter, "", WhereParameter.Operand.Equals, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(CKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCond)
             End If
             Return JoinCond

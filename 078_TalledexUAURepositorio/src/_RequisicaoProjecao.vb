@@ -1233,7 +1233,7 @@ Public MustInherit Class _RequisicaoProjecao
 			If _joinparameter.JoinConditions.ContainsKey(ColunaOrigem) Then
 				JC = _joinparameter.JoinConditions(ColunaOrigem)
 			Else
-				JC = new JoinCondition(ColunaOrigem, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JC = new JoinCondition(ColunaOrigem, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JC)
 			End If
 

@@ -588,7 +588,7 @@ Public MustInherit Class _RequisicoesFaturamentoDireto
             If (Me._joinparameter.JoinConditions.ContainsKey(fromColumn)) Then
                 jc = Me._joinparameter.JoinConditions(fromColumn)
             Else
-                jc = New Talledex.UAU.DAL.JoinCondition(fromColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New Talledex.UAU.DAL.JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 

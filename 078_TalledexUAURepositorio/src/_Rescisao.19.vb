@@ -106,7 +106,7 @@ Partial Public MustInherit Class _Rescisao
                 If _joinparameter.JoinConditions.ContainsKey(sFQC) Then
                     AddJoinCondition = _joinparameter.JoinConditions.Item(sFQC)
                 Else
-                    AddJoinCondition = New JoinCondition(sFQC, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                    AddJoinCondition = New JoinCondition(sFQC, ColumnParameter, "", Operand, False, Nothing, Nothing)
                     ' The new condition is stored before it is returned, so the next call with the
                     ' same key finds it instead of building another.
                     _joinparameter.AddJoinCondition(AddJoinCondition)

@@ -3281,12 +3281,11 @@ Public MustInherit Class _Reserva
 			End If
 
 			' An existing condition is returned as it is. The Operand argument is ignored in
-			' that case, and only a new condition is built with the defaults of the
-			' two-argument JoinCondition constructor.
+			' that case; only a new condition is built with it.
 			If _joinparameter.JoinConditions.ContainsKey(ForeignColumnName) Then
 				jc = _joinparameter.JoinConditions(ForeignColumnName)
 			Else
-				jc = New JoinCondition(ForeignColumnName, ColumnParameter)
+				jc = New JoinCondition(ForeignColumnName, ColumnParameter, Nothing, Operand)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc

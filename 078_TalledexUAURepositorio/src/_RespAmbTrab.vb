@@ -1530,7 +1530,7 @@ Public Class JoinClause
         If  _joinparameter.JoinConditions.ContainsKey(KeyIndex)
             JoinConditionReturned = _joinparameter.JoinConditions(KeyIndex)
         Else
-            JoinConditionReturned = New JoinCondition(KeyIndex, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            JoinConditionReturned = New JoinCondition(KeyIndex, ColumnParameter, "", Operand, False, Nothing, Nothing)
         	_joinparameter.AddJoinCondition(JoinConditionReturned)
         End If            
         Return JoinConditionReturned

@@ -670,7 +670,7 @@ Public MustInherit Class _Respostas
             If _joinparameter.JoinConditions.ContainsKey(strColumnParam) Then
                 condition = _joinparameter.JoinConditions.Item(strColumnParam)
             Else
-                condition = New JoinCondition(strColumnParam, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(strColumnParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

@@ -1263,8 +1263,8 @@ Public MustInherit Class _RespostasQuest
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 join = _joinparameter.JoinConditions(ColumnName)
             Else
-                ' A new condition is always created with Equal and Nothing as its last argument.
-                join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' A new condition gets the given operand and Nothing as its last argument.
+                join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
 

@@ -1536,7 +1536,7 @@ Public MustInherit Class _RevisaoGeral
 			If Me._joinparameter.JoinConditions.ContainsKey(fromTableColumn) Then
 				ret = Me._joinparameter.JoinConditions(fromTableColumn)
 			Else
-				ret = New JoinCondition(fromTableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				ret = New JoinCondition(fromTableColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(ret)
 			End If
 

@@ -537,7 +537,7 @@ Public MustInherit Class _RevisaoInsumo
                 If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                     Cond = DirectCast(_joinparameter.JoinConditions.Item(columnName), DAL.JoinCondition)
                 Else
-                    Cond = New JoinCondition(columnName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                    Cond = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                     _joinparameter.AddJoinCondition(Cond)
                 End If
                 Return Cond

@@ -960,7 +960,7 @@ Public MustInherit Class _RevisaoProgramada
 				jc = Me._joinparameter.JoinConditions(colName)
 				Return jc
 			End If
-			jc = New JoinCondition(colName, ColumnParameter, "", WhereParameter.Operand.Igual, False, Nothing, Nothing)
+			jc = New JoinCondition(colName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(jc)
 			Return jc
 		End Function

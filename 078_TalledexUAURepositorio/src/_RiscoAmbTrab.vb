@@ -1098,7 +1098,7 @@ Public MustInherit Class _RiscoAmbTrab
 
 			If Not Me._joinparameter.JoinConditions.ContainsKey(JoinColumnName) Then
 
-				CurrentJoinCondition = New Talledex.UAU.DAL.JoinCondition(JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				CurrentJoinCondition = New Talledex.UAU.DAL.JoinCondition(JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(CurrentJoinCondition)
 			Else
 				CurrentJoinCondition = Me._joinparameter.JoinConditions.Item(JoinColumnName)

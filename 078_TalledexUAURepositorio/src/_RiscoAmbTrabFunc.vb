@@ -1473,7 +1473,7 @@ Public MustInherit Class _RiscoAmbTrabFunc
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 objJoinCondition = Me._joinparameter.JoinConditions(columnName)
             Else
-                objJoinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objJoinCondition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(objJoinCondition)
 			End If
             Return objJoinCondition

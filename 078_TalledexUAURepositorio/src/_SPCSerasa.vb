@@ -2282,9 +2282,9 @@ End Class
            If Me._joinparameter.JoinConditions.ContainsKey(ColumnParameterName) Then
                cond = Me._joinparameter.JoinConditions(ColumnParameterName)
            Else
-               ' A new condition always starts with equality, an empty value and no table name,
+               ' A new condition starts with the given operand, an empty value and no table name,
                ' and is added to the shared dictionary under the computed key.
-               cond = New JoinCondition(ColumnParameterName, ColumnParameter, "", WhereParameter.Operand.equal, False, Nothing, Nothing)
+               cond = New JoinCondition(ColumnParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                Me._joinparameter.AddJoinCondition(cond)
            End If
 

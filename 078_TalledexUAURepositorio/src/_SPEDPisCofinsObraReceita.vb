@@ -981,7 +981,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnKey) Then
 				ON_ClauseYet = _joinparameter.JoinConditions.Item(ColumnKey)
 			Else
-				ON_ClauseYet = New JoinCondition(ColumnKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				ON_ClauseYet = New JoinCondition(ColumnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(ON_ClauseYet)
 			End If
 

@@ -421,7 +421,7 @@ End If
 If Me._joinparameter.JoinConditions.ContainsKey(columnKey) Then
 	joinCond = Me._joinparameter.JoinConditions(columnKey)
 Else
-	joinCond = New JoinCondition(columnKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	joinCond = New JoinCondition(columnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	Me._joinparameter.AddJoinCondition(joinCond)
 End If
 

@@ -1272,7 +1272,7 @@ Public MustInherit Class _SaidaRequisicaoEstoqueMob
             If _joinparameter.JoinConditions.ContainsKey(strFromColumnName) Then
                 join = _joinparameter.JoinConditions(strFromColumnName)
             Else
-                join = New JoinCondition(strFromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(strFromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
             End If
             Return join

@@ -1384,7 +1384,7 @@ Public MustInherit Class _SalarioFunc
 				Return _joinparameter.JoinConditions(ColumName)
 			End If
 
-			Dim newColumn As New JoinCondition(ColumName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim newColumn As New JoinCondition(ColumName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(newColumn)
 
 			Return newColumn

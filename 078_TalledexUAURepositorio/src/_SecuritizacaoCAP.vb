@@ -2264,7 +2264,7 @@ Public MustInherit Class _SecuritizacaoCAP
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				JCondition = Me._joinparameter.JoinConditions(ColumnName)
 			Else
-				JCondition = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JCondition = new JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JCondition)
 			End If
 

@@ -436,7 +436,7 @@ Partial Public MustInherit Class _SecuritizacaoContrato
                 ' A new condition starts with an empty string and Nothing in its remaining slots.
                 ' It is stored under the same key that was just tested, so the next call with the
                 ' same column and source clause finds it.
-                joinCond = New JoinCondition(idxCondition, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing )
+                joinCond = New JoinCondition(idxCondition, ColumnParameter, "", Operand, False, Nothing, Nothing )
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 

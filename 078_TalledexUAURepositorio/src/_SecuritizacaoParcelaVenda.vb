@@ -1463,7 +1463,7 @@ End Class
 		If Me._joinparameter.JoinConditions.ContainsKey(col) Then
 			jp = Me._joinparameter.JoinConditions(col)
 		Else
-			jp = New JoinCondition(col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			jp = New JoinCondition(col, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(jp)
 		End If
 

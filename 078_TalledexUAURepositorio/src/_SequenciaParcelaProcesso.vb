@@ -937,7 +937,7 @@ Public MustInherit Class _SequenciaParcelaProcesso
 			If Me._joinparameter.JoinConditions.ContainsKey(columnKey) Then
 				condition = Me._joinparameter.JoinConditions(columnKey)
 			Else
-				condition = New JoinCondition(columnKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(columnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

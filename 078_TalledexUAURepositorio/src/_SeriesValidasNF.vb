@@ -1064,7 +1064,7 @@ Partial Public MustInherit Class _SeriesValidasNF
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 j = _joinparameter.JoinConditions(ColumnName)
             Else
-                j = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
             End If
 

@@ -831,7 +831,7 @@ Public MustInherit Class _ServItemManut
 				If _joinparameter.JoinConditions.ContainsKey(key) Then
 					jc = _joinparameter.JoinConditions(key)
 				Else
-					jc = new JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					jc = new JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(jc)
 				End If
 				Return jc

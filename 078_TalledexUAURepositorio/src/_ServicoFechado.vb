@@ -1719,7 +1719,7 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
       If _joinparameter.JoinConditions.ContainsKey(coluna) Then
         condicao = _joinparameter.JoinConditions(coluna)
       Else
-        condicao = New Talledex.UAU.DAL.JoinCondition(coluna, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+        condicao = New Talledex.UAU.DAL.JoinCondition(coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
         _joinparameter.AddJoinCondition(condicao)
       End If
       Return condicao

@@ -1012,7 +1012,7 @@ Public MustInherit Class _ServicosTipologiaProducao
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 joincon = Me._joinparameter.JoinConditions(key)
             Else
-                joincon = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincon = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincon)
             End If
             

@@ -397,9 +397,9 @@ Partial Public MustInherit Class _SetViabilidade
             If _joinparameter.JoinConditions.ContainsKey(columnKey) Then
                 whereClause = _joinparameter.JoinConditions(columnKey)
             Else
-                ' A new condition is built with Equal as its operand, no value and the flag
+                ' A new condition is built with the given operand, no value and the flag
                 ' set to False, then registered under columnKey.
-                whereClause = New Talledex.UAU.DAL.JoinCondition(columnKey, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                whereClause = New Talledex.UAU.DAL.JoinCondition(columnKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' The condition is added to the shared JoinParameter, so it is visible to the
                 ' tear-off and to the query that owns this join.
                 _joinparameter.AddJoinCondition(whereClause)

@@ -2066,7 +2066,7 @@ Public MustInherit Class _SiSaida
 				If( _joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
 					join = _joinparameter.JoinConditions(ColumnName)
 				Else
-					join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+					join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, false, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(join)
 				End If
                 Return join
@@ -2079,7 +2079,7 @@ Public MustInherit Class _SiSaida
                 If(_joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
                     join = _joinparameter.JoinConditions(ColumnName)
                 Else
-                    join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+                    join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, false, Nothing, Nothing)
                     _joinparameter.AddJoinCondition(join)
                 End If
                 Return join

@@ -1957,7 +1957,7 @@ Public MustInherit Class _Simulacoes
 			If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 				condition = Me._joinparameter.JoinConditions(key)					
 			Else
-				condition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)					
+				condition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)					
 				Me._joinparameter.AddJoinCondition( condition )
 			End If
 			Return condition

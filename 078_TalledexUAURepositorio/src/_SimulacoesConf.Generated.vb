@@ -1859,7 +1859,7 @@ Public MustInherit Class _SimulacoesConf
 			End If
 
 
-			Dim ajc As JoinCondition = New JoinCondition(ColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim ajc As JoinCondition = New JoinCondition(ColName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(ajc)
 			
 			Return ajc

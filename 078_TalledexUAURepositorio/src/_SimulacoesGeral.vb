@@ -814,7 +814,7 @@ Public MustInherit Class _SimulacoesGeral
 			if _joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
 				join = _joinparameter.JoinConditions(FromColumnName)
 			Else
-    			join = new JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+    			join = new JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
     			_joinparameter.AddJoinCondition(join)
 			End If
 			Return join

@@ -88,7 +88,7 @@ Partial Public MustInherit Class _Sindicato
                 ' A new condition built here passes Nothing as its last constructor argument. The
                 ' TearOff properties pass "Sindicato" in that position. A condition keyed the same
                 ' way may therefore differ depending on which path created it first.
-                AddJoinCondition = New JoinCondition(f, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                AddJoinCondition = New JoinCondition(f, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(AddJoinCondition)
             End If
         End Function

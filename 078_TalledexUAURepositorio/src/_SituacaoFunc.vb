@@ -427,7 +427,7 @@ Public MustInherit Class _SituacaoFunc
 			If Me._joinparameter.JoinConditions.ContainsKey(Column) Then
 				jc = Me._joinparameter.JoinConditions(Column) 
 			Else	
-				jc = New JoinCondition(Column, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(Column, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If	
 		

@@ -583,7 +583,7 @@ Public MustInherit Class _SituacaoMilitar
                 Me._joinparameter.JoinConditions.ContainsKey(column) Then
                 j = Me._joinparameter.JoinConditions(column)
             Else
-                j = New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(column, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(j)
             End If
 

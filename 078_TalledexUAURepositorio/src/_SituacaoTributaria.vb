@@ -1019,7 +1019,7 @@ Public MustInherit Class _SituacaoTributaria
 			If Me._joinparameter.JoinConditions.ContainsKey(columnIndexName) Then
 				condition = Me._joinparameter.JoinConditions(columnIndexName)
 			Else
-				condition = New JoinCondition(columnIndexName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(columnIndexName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

@@ -2623,7 +2623,7 @@ End Class
             If Me._joinparameter.JoinConditions.ContainsKey(sourceColumn) Then
                 _Condition = Me._joinparameter.JoinConditions(sourceColumn)
             Else
-                _Condition = New JoinCondition(sourceColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _Condition = New JoinCondition(sourceColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_Condition)
             End If
 

@@ -771,7 +771,7 @@ Public MustInherit Class _StatusCobranca
 			If _joinparameter.JoinConditions.ContainsKey(key) = True Then
 				ret = _joinparameter.JoinConditions.Item(key)
 			Else 
-				ret = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				ret = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(ret)
 			End If 				
 			Return ret

@@ -1394,7 +1394,7 @@ Public MustInherit Class _StatusEscritura
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				where = _joinparameter.JoinConditions(key)
 			Else
-				where = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 			End If
 			

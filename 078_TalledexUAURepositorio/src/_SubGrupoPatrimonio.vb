@@ -1006,7 +1006,7 @@ Public MustInherit Class _SubGrupoPatrimonio
             If Me._joinparameter.JoinConditions.ContainsKey(newKey) Then
                 condition = Me._joinparameter.JoinConditions(newKey)
             Else
-                condition = New JoinCondition(newKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(newKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

@@ -1771,9 +1771,9 @@ Private arm As TabAjusteApuracaoICMSColumnNames
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 clause = Me._joinparameter.JoinConditions(key)
             Else
-                ' New conditions use Equal and no alias table name, unlike the TearOff conditions,
+                ' New conditions use Operand and no alias table name, unlike the TearOff conditions,
                 ' which name this table.
-                clause = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                clause = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(clause)
             End If
 

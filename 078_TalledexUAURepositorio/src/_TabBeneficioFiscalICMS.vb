@@ -1031,7 +1031,7 @@ Public MustInherit Class _TabBeneficioFiscalICMS
             If Me._joinparameter.JoinConditions.ContainsKey(IndexStr) Then
                 join = Me._joinparameter.JoinConditions.Item(IndexStr)
             Else
-                join = New JoinCondition(IndexStr, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(IndexStr, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 

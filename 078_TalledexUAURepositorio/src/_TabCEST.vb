@@ -1082,7 +1082,7 @@ Public MustInherit Class _TabCEST
 			If _joinparameter.JoinConditions.ContainsKey( ColumnName ) Then
 				JoinCond = _joinparameter.JoinConditions(ColumnName)
 			Else
-				JoinCond = New JoinCondition( ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing )
+				JoinCond = New JoinCondition( ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing )
 				_joinparameter.AddJoinCondition( JoinCond )
 			End If
 

@@ -1302,7 +1302,7 @@ Public MustInherit Class _TabCodigoESocial
            If Me._joinparameter.JoinConditions.ContainsKey(key) Then                       
                jc = Me._joinparameter.JoinConditions(key)
            Else
-               jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                Me._joinparameter.AddJoinCondition(jc)
            End If
            

@@ -884,8 +884,8 @@ Public MustInherit Class _TabCodigoTributacaoNacional
           If _joinparameter.JoinConditions.ContainsKey(key) Then
               condition = _joinparameter.JoinConditions.Item(key)
           Else
-              ' The condition is always built with the Equal operand.
-              condition = New Talledex.UAU.DAL.JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+              ' The condition is built with the given operand.
+              condition = New Talledex.UAU.DAL.JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
               _joinparameter.AddJoinCondition(condition)
           End If
 

@@ -1532,7 +1532,7 @@ End Function
            If (_joinparameter.JoinConditions.ContainsKey(FronColumn)) Then
                join = _joinparameter.JoinConditions.Item(FronColumn)
            Else            
-               join = New JoinCondition(FronColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+               join = New JoinCondition(FronColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                _joinparameter.AddJoinCondition(join)
            End if
            Return join

@@ -1051,7 +1051,7 @@ Public MustInherit Class _TabNBS
             If Me._joinparameter.JoinConditions.ContainsKey(field) Then
                 Return Me._joinparameter.JoinConditions(field)
             Else
-                Dim condition As JoinCondition = New JoinCondition(field, ColumnParameter)
+                Dim condition As JoinCondition = New JoinCondition(field, ColumnParameter, Nothing, Operand)
                 Me._joinparameter.AddJoinCondition(condition)
                 Return condition
             End If

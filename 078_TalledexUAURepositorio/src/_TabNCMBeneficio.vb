@@ -932,7 +932,7 @@ Partial Public MustInherit Class _TabNCMBeneficio
 			If _joinparameter.JoinConditions.ContainsKey(ColumnFrom) Then
 				jc = _joinparameter.JoinConditions.Item(ColumnFrom)
 			Else
-				jc = New JoinCondition(ColumnFrom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(ColumnFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -791,7 +791,7 @@ Private _joins As JoinsProxy = Nothing
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 jc = _joinparameter.JoinConditions(columnName)
             Else
-                jc = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = new JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -854,7 +854,7 @@ Public MustInherit Class _TabObservacaoLancFiscal
             If _joinparameter.JoinConditions.ContainsKey(LeftField) Then
                 jcondition = _joinparameter.JoinConditions(LeftField)
             Else
-                jcondition = new JoinCondition(LeftField, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jcondition = new JoinCondition(LeftField, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jcondition)
             End If
             Return jcondition

@@ -1138,7 +1138,7 @@ Public MustInherit Class _TabOutrasInformacoesNF
             if Me._joinparameter.joinConditions.ContainsKey(name ) then
                 condItem = Me._joinparameter.JoinConditions(name)
 			Else
-                condItem = new JoinCondition(name, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, false, Nothing, Nothing)
+                condItem = new JoinCondition(name, ColumnParameter, String.Empty, Operand, false, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condItem)            
 			End if
 

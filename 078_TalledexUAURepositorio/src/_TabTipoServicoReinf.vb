@@ -663,7 +663,7 @@ Public MustInherit Class _TabTipoServicoReinf
             If _joinparameter.JoinConditions.ContainsKey(parametersource) Then
                 Return _joinparameter.JoinConditions(parametersource)
             Else
-                Dim newWHCMD As JoinCondition = New JoinCondition(parametersource, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim newWHCMD As JoinCondition = New JoinCondition(parametersource, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(newWHCMD)
                 Return newWHCMD
                 

@@ -1538,7 +1538,7 @@ Public MustInherit Class _TabelasESocial
             If _joinparameter.JoinConditions.ContainsKey(_JoinColumnName) Then
                 _jCondition = _joinparameter.JoinConditions.Item(_JoinColumnName)
             Else
-                _jCondition = New JoinCondition(_JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _jCondition = New JoinCondition(_JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(_jCondition)
             End If
 

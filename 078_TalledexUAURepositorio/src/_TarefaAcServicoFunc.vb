@@ -1349,7 +1349,7 @@ Public MustInherit Class _TarefaAcServicoFunc
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 JoinCond = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                JoinCond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCond)
             End If
 

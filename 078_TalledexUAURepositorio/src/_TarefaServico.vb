@@ -1902,7 +1902,7 @@ Public MustInherit Class _TarefaServico
 			If Me._joinparameter.JoinConditions.ContainsKey(Key) Then
 				condition = Me._joinparameter.JoinConditions(Key)
 			Else
-				condition = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 

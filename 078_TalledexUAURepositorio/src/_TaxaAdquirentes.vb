@@ -1254,7 +1254,7 @@ Public MustInherit Class _TaxaAdquirentes
             If Me._joinparameter.JoinConditions.ContainsKey(DictionaryKey) Then
                 joinCond = Me._joinparameter.JoinConditions(DictionaryKey)
             Else
-                joinCond = New JoinCondition(DictionaryKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCond = New JoinCondition(DictionaryKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 

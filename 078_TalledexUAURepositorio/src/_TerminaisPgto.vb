@@ -1285,7 +1285,7 @@ Public MustInherit Class _TerminaisPgto
 			If _joinparameter.JoinConditions.ContainsKey( ColumnFullname ) then
 				JC = _joinparameter.JoinConditions(ColumnFullname )
 			Else
-				JC = New JoinCondition(ColumnFullname, ColumnParameter, "" , WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JC = New JoinCondition(ColumnFullname, ColumnParameter, "" , Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JC)
 			End If
 				Return JC

@@ -1534,7 +1534,7 @@ Private _joins As JoinsProxy = Nothing
             If _joinparameter.JoinConditions.ContainsKey(primaryKey) Then
                 c = _joinparameter.JoinConditions(primaryKey)
             Else
-                c = New JoinCondition(primaryKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                c = New JoinCondition(primaryKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(c)
             End If
 

@@ -1007,7 +1007,7 @@ return MyBase.LoadFromSql(strUAUADODB + s_Parameter, params, UAUADODB.CommandTyp
 			If Me._joinparameter.JoinConditions.ContainsKey(prefix) Then
 				where = Me._joinparameter.JoinConditions(prefix)
 			Else
-				where = New JoinCondition(prefix, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)                
+				where = New JoinCondition(prefix, ColumnParameter, "", Operand, False, Nothing, Nothing)                
 				Me._joinparameter.AddJoinCondition(where)       
 			End If
 

@@ -545,7 +545,7 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
             Else
                 'Se a coluna não existe vai criar ela vazia
                  'Passar Null para Value indica que é uma comparação Field com Field
-                  condicao = new Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Igual, false, 
+                  condicao = new Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, false, 
 												Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condicao)
             End If

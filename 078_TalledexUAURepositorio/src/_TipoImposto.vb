@@ -947,7 +947,7 @@ Public MustInherit Class _TipoImposto
 			If Me._joinparameter.JoinConditions.ContainsKey(param) Then
 				c = Me._joinparameter.JoinConditions(param)
 			Else
-				c = New JoinCondition(param, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				c = New JoinCondition(param, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(c)
 			End If
 			Return c

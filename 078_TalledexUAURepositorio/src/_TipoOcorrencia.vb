@@ -790,7 +790,7 @@ Public MustInherit Class _TipoOcorrencia
             If _joinparameter.JoinConditions.ContainsKey(from) Then
                 jc = _joinparameter.JoinConditions(from)
             Else
-                jc = New JoinCondition(from, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(from, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

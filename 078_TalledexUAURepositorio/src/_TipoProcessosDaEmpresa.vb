@@ -640,7 +640,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
             If Me._joinparameter.JoinConditions.ContainsKey(fromTableName) Then
                 JoinCond = Me._joinparameter.JoinConditions(fromTableName)
             Else
-                JoinCond = New Talledex.UAU.DAL.JoinCondition(fromTableName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCond = New Talledex.UAU.DAL.JoinCondition(fromTableName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCond)
             End If
             Return JoinCond

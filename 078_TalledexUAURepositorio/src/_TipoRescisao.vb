@@ -555,7 +555,7 @@ Public MustInherit Class _TipoRescisao
             If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = Me._joinparameter.JoinConditions(columnName)
             Else
-                condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 

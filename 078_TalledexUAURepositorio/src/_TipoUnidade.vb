@@ -938,7 +938,7 @@ Public MustInherit Class _TipoUnidade
 			If (_joinparameter.JoinConditions.ContainsKey(col)) Then
 				condition = _joinparameter.JoinConditions(col)
 			Else
-				condition = New JoinCondition(col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(col, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 			

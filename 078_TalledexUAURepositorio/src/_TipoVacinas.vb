@@ -899,7 +899,7 @@ Public MustInherit Class _TipoVacinas
             If Me._joinparameter.JoinConditions.ContainsKey(fromColumnName) Then
                 objJoinCondition = Me._joinparameter.JoinConditions.Item(fromColumnName)
             Else
-                objJoinCondition = New Talledex.UAU.DAL.JoinCondition(fromColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                objJoinCondition = New Talledex.UAU.DAL.JoinCondition(fromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(objJoinCondition)
             End If
 

@@ -1537,7 +1537,7 @@ Public MustInherit Class _TipoVenc
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				JCondition = _joinparameter.JoinConditions(ColumnName)
 			Else
-				JCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JCondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JCondition)
 			End If 
 				

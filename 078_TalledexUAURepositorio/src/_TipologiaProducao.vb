@@ -504,7 +504,7 @@ Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal
         If _joinparameter.JoinConditions.ContainsKey(key) Then
             result = _joinparameter.JoinConditions(key)
         Else
-            result = New JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False)
+            result = New JoinCondition(key, ColumnParameter, "", Operand, False)
             _joinparameter.AddJoinCondition(result)
         End If
         Return result

@@ -612,7 +612,7 @@ Partial Public MustInherit Class _TransfBco
 		If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			p = _joinparameter.JoinConditions.Item(ColumnName)
 		Else
-			p = New JoinCondition(ColumnName, ColumnParameter)
+			p = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
 		  _joinparameter.AddJoinCondition(p)
 		End If
 

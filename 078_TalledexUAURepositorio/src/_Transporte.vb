@@ -2102,7 +2102,7 @@ Public MustInherit Class _Transporte
 
 				'ColumnParameter representa o WhereParameter da JoinedTable
 				'ResultColumnFromJoinTable è opcional e se quiser devolver qq coisa da Joined em ARS.
-				jcond = New JoinCondition(JoinedParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jcond = New JoinCondition(JoinedParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
 				Me._joinparameter.AddJoinCondition(jcond)
 			End If

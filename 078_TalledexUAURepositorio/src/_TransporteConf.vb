@@ -1497,7 +1497,7 @@ Public Class JoinClause
 		If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 			cond = Me._joinparameter.JoinConditions(key)
 		Else
-			cond = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			cond = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(cond)
 		End If
 		Return cond

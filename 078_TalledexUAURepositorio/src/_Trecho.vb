@@ -526,7 +526,7 @@ Public MustInherit Class _Trecho
 				' Para os casos de diferentes filtros para uma mesma comparação
 				jc = CType(Me._joinparameter.JoinConditions(txt), JoinCondition)
 			Else
-				jc = New JoinCondition(txt, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(txt, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 			return jc

@@ -897,7 +897,7 @@ End Class
 		If (Me._joinparameter.JoinConditions.ContainsKey(key)) Then
 			jc = CType(Me._joinparameter.JoinConditions(key),JoinCondition)
 		Else
-			jc = new JoinCondition(key, ColumnParameter,"",WhereParameter.Operand.Equal,False, Nothing, Nothing)
+			jc = new JoinCondition(key, ColumnParameter,"",Operand,False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(jc)
 		End If
 		Return jc

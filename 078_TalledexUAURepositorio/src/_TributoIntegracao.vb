@@ -2283,7 +2283,7 @@ End Class
             If Me._joinparameter.JoinConditions.ContainsKey( fromColumn ) Then
                 jc = Me._joinparameter.JoinConditions(fromColumn)
             Else
-                jc = new JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = new JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition( jc )
             End If
             Return jc

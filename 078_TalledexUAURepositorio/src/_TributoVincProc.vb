@@ -1809,7 +1809,7 @@ Public MustInherit Class _TributoVincProc
 				joinCondition = _joinparameter.JoinConditions(key)
 			Else
 				' Unlike the tear-off conditions, this one carries no table name.
-				joinCondition = New JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 

@@ -1072,7 +1072,7 @@ Public MustInherit Class _UnidInsumoGeral
 			if Me._joinparameter.JoinConditions.ContainsKey(_join) then
 				return Me._joinparameter.JoinConditions(_join)
 			Else
-				Dim _return As JoinCondition = New JoinCondition(_join, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Dim _return As JoinCondition = New JoinCondition(_join, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(_return)
 				return _return
 			End If

@@ -1017,7 +1017,7 @@ Public MustInherit Class _Unidade
 			If _joinparameter.JoinConditions.ContainsKey (key) Then
 				whereParamJoin = _joinparameter.JoinConditions(key)
 			Else
-				whereParamJoin = New Talledex.UAU.DAL.JoinCondition (key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				whereParamJoin = New Talledex.UAU.DAL.JoinCondition (key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition (whereParamJoin)
 			End If
 			return whereParamJoin

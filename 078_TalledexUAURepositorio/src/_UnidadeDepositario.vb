@@ -726,7 +726,7 @@ Public MustInherit Class _UnidadeDepositario
 
 			Else
 
-				joinCondition = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joinCondition = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joinCondition)
 
 			End If

@@ -90,7 +90,7 @@ Partial Public MustInherit Class _UnidadeDetalhe
                 ' arguments is applied to it.
                 item = _joinparameter.JoinConditions(ConditionName)
             Else
-                item = New Talledex.UAU.DAL.JoinCondition(ConditionName, ColumnParameter, "", DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                item = New Talledex.UAU.DAL.JoinCondition(ConditionName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 ' Registration goes through the join parameter, so the condition is visible to
                 ' anything that later reads JoinConditions. This line runs only when the key

@@ -1479,7 +1479,7 @@ Public MustInherit Class _UnidadeEspelho
 			If Me._joinparameter.JoinConditions.ContainsKey(JoinColumn) Then
 				JC = Me._joinparameter.JoinConditions(JoinColumn)
 			Else
-				JC = New JoinCondition(JoinColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JC = New JoinCondition(JoinColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JC)
 			End If
 

@@ -164,7 +164,7 @@ Partial Public MustInherit Class _UnidadePer
 			If Me._joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
 				_ColumnCondition = Me._joinparameter.JoinConditions(_ColumnName)
 			Else
-				_ColumnCondition = New JoinCondition(_ColumnName, ColumnParameter)
+				_ColumnCondition = New JoinCondition(_ColumnName, ColumnParameter, Nothing, Operand)
 				Me._joinparameter.AddJoinCondition(_ColumnCondition)
 			End If
 

@@ -920,7 +920,7 @@ Public MustInherit Class _UnidadePerHistEntregaChaves
                    If Me._joinparameter.JoinConditions.ContainsKey(ColumnFrom) Then
                        exp = Me._joinparameter.JoinConditions(ColumnFrom)
                    Else
-                       exp = New JoinCondition(ColumnFrom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                       exp = New JoinCondition(ColumnFrom, ColumnParameter, "", Operand, False, Nothing, Nothing)
                        Me._joinparameter.AddJoinCondition(exp)
                    End If
                    

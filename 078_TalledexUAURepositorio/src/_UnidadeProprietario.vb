@@ -1685,7 +1685,7 @@ Public MustInherit Class _UnidadeProprietario
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				newJoinCondition = _joinparameter.JoinConditions(key)
 			Else
-				newJoinCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				newJoinCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(newJoinCondition)
 			End If
 

@@ -1847,8 +1847,8 @@ Public MustInherit Class _UnidadeProprietarioHist
             If Me._joinparameter.JoinConditions.ContainsKey(_ColumnName) Then
                 _Join = Me._joinparameter.JoinConditions.Item(_ColumnName)
             Else
-                ' New conditions are created with the Equal operand.
-                _Join = New JoinCondition(_ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions are created with the given operand.
+                _Join = New JoinCondition(_ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_Join)
             End If
             Return _Join

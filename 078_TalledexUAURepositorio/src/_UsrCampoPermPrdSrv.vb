@@ -877,7 +877,7 @@ Partial Public MustInherit Class _UsrCampoPermPrdSrv
 			If (Me._joinparameter.JoinConditions.ContainsKey(ColumnToJoin)) Then
 				theCondition = Me._joinparameter.JoinConditions(ColumnToJoin)
 			Else
-				theCondition = New JoinCondition(ColumnToJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				theCondition = New JoinCondition(ColumnToJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(theCondition)
 			End If
 			Return theCondition

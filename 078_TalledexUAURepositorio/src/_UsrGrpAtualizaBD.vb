@@ -434,7 +434,7 @@ Public MustInherit Class _UsrGrpAtualizaBD
             If (_joinparameter.JoinConditions.ContainsKey(ColumnAlias)) Then
                 jc = _joinparameter.JoinConditions(ColumnAlias)
             Else
-                jc = New JoinCondition(ColumnAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(ColumnAlias, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

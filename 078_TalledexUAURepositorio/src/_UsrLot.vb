@@ -777,7 +777,7 @@ Partial Public MustInherit Class _UsrLot
 				If (Me._joinparameter.JoinConditions.ContainsKey(fullname)) Then
 					joincondition = Me._joinparameter.JoinConditions(fullname)
 				Else
-					joincondition = New JoinCondition(fullname, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					joincondition = New JoinCondition(fullname, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(joincondition)
 				End If
 				

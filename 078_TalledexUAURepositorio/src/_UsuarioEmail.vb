@@ -689,7 +689,7 @@ Public MustInherit Class _UsuarioEmail
 				If _joinparameter.JoinConditions.ContainsKey(coluna) Then
 					condicao = _joinparameter.JoinConditions(coluna)
 				Else
-					condicao = New Talledex.UAU.DAL.JoinCondition(coluna, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					condicao = New Talledex.UAU.DAL.JoinCondition(coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(condicao)
 				End If
 

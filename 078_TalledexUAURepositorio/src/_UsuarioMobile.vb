@@ -346,7 +346,7 @@ Public MustInherit Class _UsuarioMobile
 			If Me._joinparameter.JoinConditions.ContainsKey(currentColumnJoin) Then
 				jc = Me._joinparameter.JoinConditions(currentColumnJoin)
 			Else
-				jc = new JoinCondition(currentColumnJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = new JoinCondition(currentColumnJoin, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 			Return jc

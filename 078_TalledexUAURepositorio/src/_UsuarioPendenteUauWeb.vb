@@ -670,7 +670,7 @@ Public MustInherit Class _UsuarioPendenteUauWeb
             If Me._joinparameter.JoinConditions.ContainsKey(FromParameterName) Then
                 JoinCondition1 = Me._joinparameter.JoinConditions(FromParameterName)
             Else
-                JoinCondition1 = New JoinCondition(FromParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition1 = New JoinCondition(FromParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCondition1)
             End If
 

@@ -2718,7 +2718,7 @@ Public MustInherit Class _Usuarios
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 jc = CType(Me._joinparameter.JoinConditions(key), JoinCondition)
             Else
-                jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc

@@ -862,7 +862,7 @@ Public MustInherit Class _ValIdxHistorico
 			if _joinparameter.JoinConditions.ContainsKey(columnFromjoin) Then
 				JoinCondition = _joinparameter.JoinConditions(columnFromjoin)
 			Else	
-				JoinCondition = New JoinCondition(columnFromjoin, ColumnParameter, "", WhereParameter.Operand.Equal, False,Nothing, Nothing)
+				JoinCondition = New JoinCondition(columnFromjoin, ColumnParameter, "", Operand, False,Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JoinCondition)
 			End If
 

@@ -1188,7 +1188,7 @@ Public MustInherit Class _Vencimentos
 			If Me._joinparameter.JoinConditions.ContainsKey(FromParameter) Then
 				c = Me._joinparameter.JoinConditions.Item(FromParameter)
 			Else
-				c = New JoinCondition(FromParameter, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				c = New JoinCondition(FromParameter, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(c)
 			End If
 			Return c

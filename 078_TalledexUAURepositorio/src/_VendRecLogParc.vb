@@ -2520,7 +2520,7 @@ Public Class JoinClause
             columnName = "[" & FromJoinClause._joinparameter.JoinedAlias & "].[" & ColumnParameter.Name.Replace("@", "") & "]"
         End If
         If Not _joinparameter.JoinConditions.ContainsKey(columnName) Then
-            condicao = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            condicao = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(condicao)
             Return condicao
         else

@@ -3239,7 +3239,7 @@ Public MustInherit Class _VendaCarteira
 			If _joinparameter.JoinConditions.ContainsKey(fromColumn) Then
 				condition = _joinparameter.JoinConditions(fromColumn)
 			Else
-				condition = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 

@@ -1021,7 +1021,7 @@ MustInherit Public Class _VendaCarteiraEvento
 
             Else
 
-                join_condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join_condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join_condition)
 
             End If

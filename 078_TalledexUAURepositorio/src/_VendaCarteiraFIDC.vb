@@ -1666,7 +1666,7 @@ Public Overridable Property s_PercentualJuros_vcf As String
 		If (Me._joinparameter.JoinConditions.ContainsKey(JoinColumnName)) Then
 			join = Me._joinparameter.JoinConditions.Item(JoinColumnName)
 		Else
-			join = New JoinCondition(JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			join = New JoinCondition(JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(join)
 		End If
 

@@ -1277,7 +1277,7 @@ End Property
 				If (_joinparameter.JoinConditions.ContainsKey(columnFullName)) Then
 					where = _joinparameter.JoinConditions(columnFullName)
 				Else
-					where = New JoinCondition(columnFullName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					where = New JoinCondition(columnFullName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(where)
 				End If
 			

@@ -1131,7 +1131,7 @@ Public MustInherit Class _VendaCarteiraProcPag
 		End Sub
 
 		''' <summary>
-		''' Adds or returns an equality condition keyed by column. Without FromJoinClause the key is
+		''' Adds or returns a join condition keyed by column. Without FromJoinClause the key is
 		''' the parameter name without "@", for example "Empresa_vcproc". With a clause whose
 		''' JoinedAlias is "V2" the key is "[V2].[Empresa_vcproc]". Conditions on the same column
 		''' from different aliases therefore do not collide.
@@ -1153,7 +1153,7 @@ Public MustInherit Class _VendaCarteiraProcPag
 			If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 				where = Me._joinparameter.JoinConditions(key)
 			Else
-				where = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 

@@ -520,8 +520,8 @@ Partial Public MustInherit Class _VendaCarteiraReceberRecebida
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				_jc = _joinparameter.JoinConditions(ColumnName)
 			Else
-				' New conditions built here always start with the Equal operand.
-				_jc = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' New conditions built here start with the given operand.
+				_jc = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(_jc)
 			End If
 

@@ -467,7 +467,7 @@ If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 	JC = _joinparameter.JoinConditions(ColumnName)
 
 Else
-	JC = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	JC = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	_joinparameter.AddJoinCondition(JC)
 
 End If

@@ -1088,7 +1088,7 @@ Public MustInherit Class _VendaClienteHist
 		If Me._joinparameter.JoinConditions.ContainsKey(columnname) Then
 			condition = Me._joinparameter.JoinConditions(columnname)
 		Else
-			condition = new JoinCondition(columnname, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+			condition = new JoinCondition(columnname, ColumnParameter, "", Operand, false, Nothing, Nothing)
 			 Me._joinparameter.AddJoinCondition(condition)
 		End If
 

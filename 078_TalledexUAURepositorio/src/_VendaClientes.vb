@@ -1007,7 +1007,7 @@ Public MustInherit Class _VendaClientes
 			If _joinparameter.JoinConditions.ContainsKey(FromColumn) Then
 				jc = _joinparameter.JoinConditions(FromColumn)
 			Else
-				jc = new JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = new JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 

@@ -1546,7 +1546,7 @@ Public MustInherit Class _VendaDescontoImpostoHist
             if _joinparameter.JoinConditions.ContainsKey(nameInDictionary) Then 
                 condition = _joinparameter.JoinConditions(nameInDictionary)
             Else
-                condition = New JoinCondition(nameInDictionary, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(nameInDictionary, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If  
 

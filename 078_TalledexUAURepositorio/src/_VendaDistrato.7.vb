@@ -645,7 +645,7 @@ Partial Public MustInherit Class _VendaDistrato
 				' call is not applied to it.
 				where = Me._joinparameter.JoinConditions(joinConditionKey)
 			Else				
-				where = New JoinCondition(joinConditionKey, ColumnParameter, "", WhereParameter.Operand.Equal, False)
+				where = New JoinCondition(joinConditionKey, ColumnParameter, "", Operand, False)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 						

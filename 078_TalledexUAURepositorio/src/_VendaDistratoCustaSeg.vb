@@ -1499,7 +1499,7 @@ Public MustInherit Class _VendaDistratoCustaSeg
 			If _joinparameter.JoinConditions.ContainsKey(key) Then
 				Join = _joinparameter.JoinConditions(key)
 			Else
-				Join = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				Join = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(Join)
 			End If
 

@@ -1530,7 +1530,7 @@ Public MustInherit Class _VendaDistratoDesconto
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				join = _joinparameter.JoinConditions.Item(ColumnName)
 			Else
-				join = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 

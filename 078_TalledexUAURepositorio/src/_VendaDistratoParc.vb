@@ -1655,7 +1655,7 @@ Public MustInherit Class _VendaDistratoParc
             If Me._joinparameter.JoinConditions.ContainsKey(key) Then
                 joinCondition = Me._joinparameter.JoinConditions(key)
             Else
-                joinCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
             End If
 

@@ -968,7 +968,7 @@ Public MustInherit Class _VendaDistratoParcPgto
             If (_joinparameter.JoinConditions.ContainsKey(strColumnName)) Then
                 result = Me._joinparameter.JoinConditions(strColumnName)
             Else
-                result = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                result = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(result)
             End If
 

@@ -136,7 +136,7 @@ Partial Public MustInherit Class _VendaHist
             Else
                 ' The new condition keeps the original ColumnParameter next to the derived
                 ' name used as its key.
-                JoinCondition = New UAU.DAL.JoinCondition(Columnname, ColumnParameter, "", UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition = New UAU.DAL.JoinCondition(Columnname, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' The condition is added to the JoinParameter before it is returned. Even a
                 ' caller that only reads the result leaves the condition in the join.
                 _joinparameter.AddJoinCondition(JoinCondition)

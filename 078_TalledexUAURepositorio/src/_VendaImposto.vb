@@ -928,7 +928,7 @@ Public MustInherit Class _VendaImposto
             If (_joinparameter.JoinConditions.ContainsKey(LeftOperand)) Then
                 AddJoinCondition = _joinparameter.JoinConditions.Item(LeftOperand)
             Else
-                AddJoinCondition = New JoinCondition(LeftOperand, ColumnParameter, "", WhereParameter.Operand.Equal,
+                AddJoinCondition = New JoinCondition(LeftOperand, ColumnParameter, "", Operand,
                                                     false, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(AddJoinCondition)
             End If

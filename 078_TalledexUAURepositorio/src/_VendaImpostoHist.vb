@@ -1178,7 +1178,7 @@ Inherits SqlClientEntity
 			If _joinparameter.JoinConditions.ContainsKey(FieldName) Then
 				JoinCndt = _joinparameter.JoinConditions.Item(FieldName)
 			Else
-				JoinCndt = New JoinCondition(FieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JoinCndt = New JoinCondition(FieldName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(JoinCndt)
 			End If
 

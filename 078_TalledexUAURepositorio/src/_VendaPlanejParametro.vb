@@ -1321,8 +1321,8 @@ Public MustInherit Class _VendaPlanejParametro
 			If _joinparameter.JoinConditions.ContainsKey(nomeColuna) Then
 				condicao = _joinparameter.JoinConditions(nomeColuna)
 			Else
-				' A new condition always starts with an empty value and the Equal operand.
-				condicao = New JoinCondition(nomeColuna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' A new condition always starts with an empty value and the given operand.
+				condicao = New JoinCondition(nomeColuna, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condicao)
 			End If
 

@@ -995,7 +995,7 @@ Public MustInherit Class _VendaPropostaVenda
                If Me._joinparameter.JoinConditions.ContainsKey(KeyStr) Then
                    JoinCdt = Me._joinparameter.JoinConditions(KeyStr)
                Else
-                   JoinCdt = New Talledex.UAU.DAL.JoinCondition(KeyStr, ColumnParameter)
+                   JoinCdt = New Talledex.UAU.DAL.JoinCondition(KeyStr, ColumnParameter, Nothing, Operand)
                    Me._joinparameter.AddJoinCondition(JoinCdt)
                End If
                Return JoinCdt

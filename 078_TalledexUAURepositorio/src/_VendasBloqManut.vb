@@ -1026,7 +1026,7 @@ Public MustInherit Class _VendasBloqManut
             If _joinparameter.JoinConditions.ContainsKey(joinParam) Then
                 condition = _joinparameter.JoinConditions(joinParam)
             Else
-                condition = New JoinCondition(joinParam, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(joinParam, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 

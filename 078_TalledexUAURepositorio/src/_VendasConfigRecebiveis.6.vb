@@ -501,7 +501,7 @@ Partial Public Class _VendasConfigRecebiveis
 			If Me._joinparameter.JoinConditions.ContainsKey (columnName) Then
 				_JC = Me._joinparameter.JoinConditions(columnName)
 			Else
-				_JC = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				_JC = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(_JC)
 			End If
 

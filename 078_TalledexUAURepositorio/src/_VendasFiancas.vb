@@ -1387,7 +1387,7 @@ Public MustInherit Class _VendasFiancas
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 Return _joinparameter.JoinConditions(columnName)
             Else
-                Dim join As JoinCondition = New JoinCondition(columnName, columnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim join As JoinCondition = New JoinCondition(columnName, columnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(join)
                 Return join
             End If

@@ -1074,7 +1074,7 @@ Public MustInherit Class _VendasFinanciamentoImobiliario
 				If _joinparameter.JoinConditions.ContainsKey(conditionName)	Then
 					cond = _joinparameter.JoinConditions(conditionName)
 				Else
-					cond = New JoinCondition(conditionName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+					cond = New JoinCondition(conditionName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(cond)
 				End If			
 				Return cond

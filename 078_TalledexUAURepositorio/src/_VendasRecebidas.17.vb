@@ -281,7 +281,7 @@ Partial Public Class JoinClause
 		Else
             ' Reached only when the key is new. Later calls find this condition again only if
             ' _joinparameter.AddJoinCondition files it under the same ColumnName.
-            JoinCond = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+            JoinCond = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
             _joinparameter.AddJoinCondition(JoinCond)
 		End If
 		' The returned condition may be a new one or one registered earlier. Callers cannot tell

@@ -1343,7 +1343,7 @@ Public MustInherit Class _VendasSeguroHist
 			If _joinparameter.JoinConditions.ContainsKey( colName ) Then
 				condition = _joinparameter.JoinConditions(colName)
 			Else
-				condition = New JoinCondition( colName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing )
+				condition = New JoinCondition( colName, ColumnParameter, "", Operand, False, Nothing, Nothing )
 				_joinparameter.AddJoinCondition(condition)
 			End If
 			

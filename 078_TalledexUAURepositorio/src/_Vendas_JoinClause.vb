@@ -87,8 +87,8 @@ Partial Public MustInherit Class _Vendas
                 ' this call are not applied to it.
                 joinCond = _joinparameter.JoinConditions.Item(strColumnName)
             Else
-                ' New conditions always get the Equal operand here, whatever Operand was passed.
-                joinCond = New JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions get the Operand passed in.
+                joinCond = New JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 ' Registering before returning makes the next call for this column take the
                 ' ContainsKey branch.
                 _joinparameter.AddJoinCondition(joinCond)

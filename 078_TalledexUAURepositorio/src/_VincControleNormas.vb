@@ -695,7 +695,7 @@ Public MustInherit Class _VincControleNormas
 			If Me._joinparameter.JoinConditions.ContainsKey(coluna) Then
 				condicao = Me._joinparameter.JoinConditions(coluna)
 			Else
-				condicao = New JoinCondition(coluna, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condicao = New JoinCondition(coluna, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condicao)
 			End If
 			

@@ -940,8 +940,8 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
         End Sub
 
         ''' <summary>
-        ''' The Operand argument is not passed on. Every condition created here is built with
-        ''' Equal.
+        ''' Every condition created here is built with the Operand argument, Equal by
+        ''' default.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As _VincProcVendaDistratoAvulso.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _
         Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -963,7 +963,7 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 joincondition = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                joincondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincondition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
 

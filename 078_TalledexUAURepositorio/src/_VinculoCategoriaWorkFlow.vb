@@ -600,7 +600,7 @@ Public MustInherit Class _VinculoCategoriaWorkFlow
             If Me._joinparameter.JoinConditions.ContainsKey(JoinConditionKey) Then
                 JConditions = _joinparameter.JoinConditions(JoinConditionKey)
             Else
-                JConditions = New JoinCondition(JoinConditionKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JConditions = New JoinCondition(JoinConditionKey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JConditions)
             End If
             Return JConditions

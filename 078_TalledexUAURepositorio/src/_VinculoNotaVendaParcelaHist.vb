@@ -1733,7 +1733,7 @@ Public MustInherit Class _VinculoNotaVendaParcelaHist
                 jc = _joinparameter.JoinConditions(Key)
             Else
                 'Não Precisa AND para o primeiro JoinCondition
-                jc = New JoinCondition(Key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(Key, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 

@@ -1533,7 +1533,7 @@ Public MustInherit Class _VinculoRecebePgtoDivAcompContratoVenda
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				jc = Me._joinparameter.JoinConditions(columnName)
 			Else
-				jc = New JoinCondition(columnName, ColumnParameter)				
+				jc = New JoinCondition(columnName, ColumnParameter, Nothing, Operand)				
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 			

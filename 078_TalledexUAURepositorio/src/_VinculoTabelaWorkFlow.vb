@@ -707,7 +707,7 @@ Public MustInherit Class _VinculoTabelaWorkFlow
                 Return _joinparameter.JoinConditions.Item(strJoin)
             End If
 
-            Dim join As JoinCondition = New JoinCondition(strJoin, ColumnParameter)
+            Dim join As JoinCondition = New JoinCondition(strJoin, ColumnParameter, Nothing, Operand)
 
             _joinparameter.AddJoinCondition(join)
 

@@ -1695,7 +1695,7 @@ Partial Public MustInherit Class _VoltaAutomatico
                 join = _joinparameter.JoinConditions(FromColumnName)
             Else
 
-                join = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 
                 _joinparameter.AddJoinCondition(join)
             End If

@@ -1237,7 +1237,7 @@ Public MustInherit Class _VoltaLogExecucao
             If Me._joinparameter.JoinConditions.ContainsKey(FromTable) Then
                 cond = Me._joinparameter.JoinConditions(FromTable)
             Else
-                cond = New JoinCondition(FromTable, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                cond = New JoinCondition(FromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(cond)
             End If
 

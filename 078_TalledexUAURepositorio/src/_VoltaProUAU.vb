@@ -1111,7 +1111,7 @@ Public MustInherit Class _VoltaProUAU
 			If Me._joinparameter.JoinConditions.ContainsKey(FromColumnName) Then
 				JoinCondition = Me._joinparameter.JoinConditions(FromColumnName)
 			Else
-				JoinCondition = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JoinCondition = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(JoinCondition)
 			End If
 			Return JoinCondition

@@ -1048,7 +1048,7 @@ Public MustInherit Class _Webhook
 			If _joinparameter.JoinConditions.ContainsKey(FromColumn) Then
 			    JoinConditonObject = _joinparameter.JoinConditions(FromColumn)
 			Else
-				JoinConditonObject = new JoinCondition(FromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				JoinConditonObject = new JoinCondition(FromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			    
 				_joinparameter.AddJoinCondition(JoinConditonObject)
 		    	

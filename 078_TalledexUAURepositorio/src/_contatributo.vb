@@ -2043,8 +2043,8 @@ Public MustInherit Class _ContaTributo
         ''' <summary>
         ''' Builds the lookup key for a join condition from the column and, if given, the alias
         ''' of another joined clause. When a condition with that key already exists, the
-        ''' existing condition is returned unchanged. The new JoinCondition is always created
-        ''' with the Equal operand.
+        ''' existing condition is returned unchanged. The new JoinCondition is created with the
+        ''' given operand.
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
                                          ByVal ColumnParameter As Parameter, _
@@ -2070,7 +2070,7 @@ Public MustInherit Class _ContaTributo
                 Return Me._joinparameter.JoinConditions(JoinFromTable)
             Else
 
-                Dim JClause As New Talledex.UAU.DAL.JoinCondition(JoinFromTable, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                Dim JClause As New Talledex.UAU.DAL.JoinCondition(JoinFromTable, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JClause)
 
                 Return JClause

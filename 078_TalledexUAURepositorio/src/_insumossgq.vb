@@ -1401,7 +1401,7 @@ Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal Colum
 	If _joinparameter.JoinConditions.ContainsKey(sColumnName) Then
 		jc = _joinparameter.JoinConditions(sColumnName)
 	Else
-		jc = New JoinCondition(sColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+		jc = New JoinCondition(sColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		_joinparameter.AddJoinCondition(jc)
 	End If
 		

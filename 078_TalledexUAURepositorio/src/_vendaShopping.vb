@@ -2088,7 +2088,7 @@ Public MustInherit Class _vendaShopping
 			If Me._joinparameter.JoinConditions.ContainsKey(leftValue) Then
 				joincond = Me._joinparameter.JoinConditions(leftValue)    
 			Else
-				joincond = New JoinCondition(leftValue, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				joincond = New JoinCondition(leftValue, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(joincond)
 			End If
 
