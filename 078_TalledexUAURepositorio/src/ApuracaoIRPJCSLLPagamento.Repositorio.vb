@@ -361,13 +361,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLPagamento
     ''' Moves the cursor to a zero-based position by rewinding and stepping forward, so each
     ''' call costs up to RowCount moves. For example, Index 2 gives Rewind then two MoveNext
     ''' calls, landing on the third row. An index of zero or less lands on the first row. An
-    ''' index of RowCount or more steps RowCount times, which leaves the cursor past the last
-    ''' row.
+    ''' index of RowCount or more steps RowCount - 1 times, which leaves the cursor on the
+    ''' last row.
     ''' </summary>
     Public Sub Item(Index As Int32)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

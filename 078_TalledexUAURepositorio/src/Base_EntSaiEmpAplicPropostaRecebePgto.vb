@@ -490,12 +490,12 @@ Public MustInherit Class _EntSaiEmpAplicPropostaRecebePgto
 	''' Rewind followed by three MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount walks RowCount steps from the start, moving beyond the last
+		' An index at or past RowCount walks RowCount - 1 steps from the start, moving to the last
 		' row.
 		If Index >= MyBase.Rowcount Then
 			MyBase.Rewind()
 
-			For count As Integer = 0 To MyBase.RowCount - 1
+			For count As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -719,12 +719,12 @@ End Class
     ''' <summary>
     ''' Moves the cursor to a zero-based row. Index 0 or less stays on the first row. Example:
     ''' Index 3 with 5 rows rewinds and then moves 3 times, landing on the fourth row. Any Index
-    ''' of 5 or more with 5 rows rewinds and then moves 5 times.
+    ''' of 5 or more with 5 rows rewinds and then moves 4 times.
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 to MyBase.RowCount - 1
+            For i As Integer = 0 to MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

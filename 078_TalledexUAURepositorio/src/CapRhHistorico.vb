@@ -745,13 +745,13 @@ End Class
     
 ''' <summary>
 ''' This positions the cursor by stepping from the first row. Index 0 or less stays on the first
-''' row. An index of RowCount or more steps RowCount times. With RowCount 3, Item(2) rewinds and
-''' then moves twice, landing on the third row.
+''' row. An index of RowCount or more steps RowCount - 1 times. With RowCount 3, Item(2) rewinds
+''' and then moves twice, landing on the third row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
     if index >= Me.RowCount then
         Me.Rewind()     
-        For i As Integer = 0 To Me.RowCount - 1
+        For i As Integer = 0 To Me.RowCount - 2
             Me.MoveNext()
         Next 
     elseif index <= 0 then

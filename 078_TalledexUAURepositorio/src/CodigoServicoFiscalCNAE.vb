@@ -466,12 +466,12 @@ Public MustInherit Class _CodigoServicoFiscalCNAE
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. For
 	''' example, Index 3 is reached by Rewind and then three MoveNext calls, landing on the fourth
 	''' row. An Index of zero or less stays on the rewound row. An Index at or past RowCount steps
-	''' RowCount times from the rewound position.
+	''' RowCount - 1 times from the rewound position.
 	''' </summary>
 	Public Sub Item (ByVal Index As Integer)
 		If Index >= RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1 Step 1
+			For i As Integer = 0 To RowCount - 2 Step 1
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1548,15 +1548,15 @@ End Function
 ''' <summary>
 ''' Positions the cursor by zero-based row index rather than returning a row. Index 0 or less
 ''' rewinds to the first row. With five rows, Index 2 rewinds and moves twice, landing on the
-''' third row. Index 5 or more moves RowCount times from the first row, which leaves the cursor
-''' after the last row.
+''' third row. Index 5 or more moves RowCount - 1 times from the first row, which leaves the
+''' cursor on the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
 If Index >= MyBase.RowCount Then
 MyBase.Rewind()
 
-For i AS Integer = 0 To (MyBase.RowCount) - 1
+For i AS Integer = 0 To (MyBase.RowCount) - 2
 MyBase.MoveNext()
 Next
 ElseIf Index <= 0 Then

@@ -1331,8 +1331,8 @@ Public MustInherit Class _ComprasSI
 	''' <summary>
 	''' Positions the cursor by zero-based index: Index 2 rewinds and moves twice to reach the
 	''' third row. Zero or a negative index stays where Rewind leaves it. An index at or past
-	''' RowCount moves once per row, so with 3 rows and Index 5 the cursor ends three moves from
-	''' the start, past the last row.
+	''' RowCount moves once per row after the first, so with 3 rows and Index 5 the cursor ends
+	''' two moves from the start, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -1340,7 +1340,7 @@ Public MustInherit Class _ComprasSI
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For iRow = 0 To MyBase.RowCount - 1
+			For iRow = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

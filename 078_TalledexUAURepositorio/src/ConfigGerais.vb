@@ -692,7 +692,7 @@ End Class
 
 	''' <summary>
 	''' Positions the cursor by counting moves from the first row. With RowCount 3: Index 2 makes
-	''' two moves, Index 0 or any negative value makes none, and Index 5 makes three moves.
+	''' two moves, Index 0 or any negative value makes none, and Index 5 makes two moves.
 	''' </summary>
 	Public sub Item(ByVal Index As Integer)
 
@@ -700,7 +700,7 @@ End Class
 
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i=0 To Me.RowCount - 1
+			For i=0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf(index <= 0) Then

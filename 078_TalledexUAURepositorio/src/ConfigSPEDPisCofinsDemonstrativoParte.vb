@@ -881,9 +881,9 @@ End Class
 Private _fields As MyFields = New MyFields()
 
 ''' <summary>
-''' If Index is at or above RowCount, the cursor rewinds and then moves RowCount times, running
-''' past the last row. If Index is zero or below, it only rewinds. Otherwise it rewinds and
-''' moves Index times: Index 2 with five rows makes two MoveNext calls from the rewound
+''' If Index is at or above RowCount, the cursor rewinds and then moves RowCount - 1 times,
+''' running to the last row. If Index is zero or below, it only rewinds. Otherwise it rewinds
+''' and moves Index times: Index 2 with five rows makes two MoveNext calls from the rewound
 ''' position.
 ''' </summary>
 Public Sub Item(ByVal Index As Int32)
@@ -893,7 +893,7 @@ If Index >= MyBase.RowCount Then
 
 MyBase.Rewind
 
-For i as Int32 = 0 To MyBase.RowCount - 1
+For i as Int32 = 0 To MyBase.RowCount - 2
 			
 MyBase.MoveNext()
 

@@ -607,14 +607,14 @@ End Class
 	End Function
 
 	''' <summary>
-	''' Index at or above RowCount moves RowCount times from the first row, which ends past the last
-	''' row. Index of zero or less stays on the first row. With 3 rows, Index 2 makes two moves and
-	''' lands on the third row, and Index 5 makes three moves and ends past the end.
+	''' Index at or above RowCount moves RowCount - 1 times from the first row, which ends on the
+	''' last row. Index of zero or less stays on the first row. With 3 rows, Index 2 makes two moves
+	''' and lands on the third row, and Index 5 makes two moves and ends on the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1 
+			For i As Integer = 0 To Me.RowCount - 2 
 				Me.MoveNext()
 			Next	
 		Else 

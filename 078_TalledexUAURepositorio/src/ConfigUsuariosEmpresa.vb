@@ -293,7 +293,7 @@ Public Sub Item(ByVal Index As Integer)
 
 	If Index >= Me.RowCount Then
 		Me.Rewind()
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 	ElseIf Index <= 0 Then

@@ -2016,8 +2016,8 @@ Public MustInherit Class _ContratoSocialSocioEmpresa
 	''' <summary>
 	''' Positions the cursor by zero-based row index by rewinding and stepping forward, so the
 	''' cost grows with Index. Out-of-range values are clamped. With three rows, Item(2) makes
-	''' two MoveNext calls and stops on the third row, while Item(5) makes three and ends past
-	''' the last row.
+	''' two MoveNext calls and stops on the third row, while Item(5) makes two and ends on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 
@@ -2025,9 +2025,8 @@ Public MustInherit Class _ContratoSocialSocioEmpresa
 		' more. The loop then runs no times and only Rewind takes effect.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			' Making RowCount MoveNext calls from the first row ends one step past the last
-			' row, not on it.
-			For count As Integer = 0 To MyBase.RowCount - 1
+			' Making RowCount - 1 MoveNext calls from the first row ends on the last row.
+			For count As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

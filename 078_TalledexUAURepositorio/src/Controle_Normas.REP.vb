@@ -1670,15 +1670,15 @@ Public MustInherit Class _ControleNormas
 	''' <summary>
 	''' Positions the cursor by counting MoveNext calls from the first row, with Rewind placing the
 	''' cursor on the first row. An Index of 0 or less stays on the first row. An Index of 3 makes
-	''' three moves and lands on the fourth row. An Index at or above RowCount makes RowCount moves,
-	''' so with RowCount 5 the cursor ends one past the last row. The cost grows with Index because
+	''' three moves and lands on the fourth row. An Index at or above RowCount makes RowCount - 1
+	''' moves, so with RowCount 5 the cursor ends on the last row. The cost grows with Index because
 	''' every call starts again from the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index AS Integer)
         Dim i As Integer
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -443,11 +443,11 @@ Public MustInherit Class _CotacaoGeral
 
 	' recoloca o recordset no indice('Index') especificado. Ex: Aqui, esta item é para recolocar o ponteiro no proximo item do grupo
 	Public Sub Item(Index as Integer)
-		' Any index at or past RowCount moves one step beyond the last row. Starting from the
-		' first row, RowCount MoveNext calls leave no current row.
+		' Any index at or past RowCount moves to the last row. Starting from the first row,
+		' RowCount - 1 MoveNext calls leave the last row current.
 		If Index >= MyBase.RowCount then
 			MyBase.Rewind()		
-			for i As Integer = 0 To MyBase.RowCount - 1 Step 1
+			for i As Integer = 0 To MyBase.RowCount - 2 Step 1
 				MyBase.MoveNext()
 			Next
 

@@ -1271,12 +1271,12 @@ Partial Public MustInherit Class _DadosProcEstornoCusto
 		Public Sub Item(ByVal Index As Integer)
 		   Dim i As Integer
 	   
-		   ' An index at or past RowCount steps RowCount times, which leaves the cursor after the
-		   ' last row.
+		   ' An index at or past RowCount steps RowCount - 1 times, which leaves the cursor on
+		   ' the last row.
 		   If (Index >= Me.RowCount) Then
 			  Rewind()
 	
-			  For i = 0 To RowCount-1
+			  For i = 0 To RowCount-2
 				 MoveNext()
 			  Next
 		   ElseIf (Index <= 0) Then

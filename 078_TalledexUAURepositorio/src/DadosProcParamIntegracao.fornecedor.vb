@@ -13,15 +13,15 @@ Partial Public MustInherit Class _DadosProcParamIntegracao
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For
     ''' example, Index 2 with 5 rows means Rewind and two MoveNext calls, leaving the cursor on
-    ''' the third row. An Index at or above RowCount steps RowCount times and leaves the cursor
-    ''' past the last row. Zero or a negative Index rewinds to the first row. The cost is linear
-    ''' in Index.
+    ''' the third row. An Index at or above RowCount steps RowCount - 1 times and leaves the
+    ''' cursor on the last row. Zero or a negative Index rewinds to the first row. The cost is
+    ''' linear in Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -1403,13 +1403,13 @@ Public MustInherit Class _Depositos
 			''' <summary>
 			''' Positions the cursor by walking from the first row, so the cost grows with
 			''' Index. Index 0 or below stays on the first row. Index 3 makes three moves and
-			''' lands on the fourth row. Index at or above RowCount makes RowCount moves, which
-			''' ends one step past the last row.
+			''' lands on the fourth row. Index at or above RowCount makes RowCount - 1 moves,
+			''' which ends on the last row.
 			''' </summary>
 			Public Sub Item(ByVal Index As Integer)
 				If Index >= Me.RowCount Then
 					Me.Rewind()
-					For i As Integer = 0 To Me.RowCount - 1
+					For i As Integer = 0 To Me.RowCount - 2
 						Me.MoveNext()
 					Next
 				ElseIf Index <= 0 Then

@@ -609,11 +609,11 @@ Public Overridable	Property s_FornProcPrincipal_DescI() As String
 		Dim i As Integer
 
 		' When Index is at or past RowCount, the cursor is rewound and then advanced once per
-		' row, so it ends one step past the last row rather than on it. For example, with
-		' RowCount 3, Item(5) and Item(3) both make three MoveNext calls.
+		' row after the first, so it ends on the last row. For example, with RowCount 3,
+		' Item(5) and Item(3) both make two MoveNext calls.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			for i = 0 To MyBase.RowCount - 1
+			for i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

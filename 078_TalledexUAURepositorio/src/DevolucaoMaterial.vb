@@ -740,14 +740,14 @@ Public Class ColumnNames
 
     ''' <summary>
     ''' Moves the cursor to a zero-based row. Index 0 or below goes to the first row, and Index at
-    ''' or past RowCount moves past the last row. With RowCount 3, Index 2 makes two MoveNext calls
-    ''' and lands on the third row; Index 5 makes three and ends past the end.
+    ''' or past RowCount moves to the last row. With RowCount 3, Index 2 makes two MoveNext calls
+    ''' and lands on the third row; Index 5 makes two and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -450,13 +450,13 @@ Return ucomm
 
 Public Sub Item(ByVal Index As Integer)
 
-' Index is clamped. At or above RowCount, the cursor moves forward RowCount times from the
-' first row and ends one step past the last row. At or below zero, it stays on the first
-' row. Example: with 5 rows, Index 2 makes two MoveNext calls and lands on the third row,
-' and Index 9 makes five.
+' Index is clamped. At or above RowCount, the cursor moves forward RowCount - 1 times from
+' the first row and ends on the last row. At or below zero, it stays on the first row.
+' Example: with 5 rows, Index 2 makes two MoveNext calls and lands on the third row, and
+' Index 9 makes four.
 If Index >= Me.RowCount Then
 	Me.Rewind()
-	For i As Integer = 0 To Me.RowCount - 1
+	For i As Integer = 0 To Me.RowCount - 2
 		Me.MoveNext()
 	Next
 ElseIf Index <= 0 Then

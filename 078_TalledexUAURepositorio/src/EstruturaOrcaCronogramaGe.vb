@@ -1236,11 +1236,11 @@ Private _aggregateClause As AggregateClause = Nothing
 	''' lands on the third row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
-		' An Index at or beyond RowCount steps RowCount times from the first row, one step
-		' past the last row. With three rows, that is three MoveNext calls.
+		' An Index at or beyond RowCount steps RowCount - 1 times from the first row, to
+		' the last row. With three rows, that is two MoveNext calls.
 		If Index >= RowCount Then
 			Rewind()
-			for i = 0 to RowCount-1
+			for i = 0 to RowCount-2
 				MoveNext()
 			next
 		Else

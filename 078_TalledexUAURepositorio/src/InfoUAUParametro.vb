@@ -1457,12 +1457,12 @@ End Function
 ''' <param name="Index">Index of List.</param>
    Public Sub Item(ByVal Index As Int32)
 	Dim indice As Int32
-	' An Index at or past RowCount steps from the first row RowCount times, ending past the
-	' last row. With RowCount 0, every Index lands here and the loop runs no times.
+	' An Index at or past RowCount steps from the first row RowCount - 1 times, ending on
+	' the last row. With RowCount 0, every Index lands here and the loop runs no times.
 	If (Index >= MyBase.RowCount) Then
 		MyBase.Rewind()
 
-           For indice = 0 To MyBase.RowCount - 1
+           For indice = 0 To MyBase.RowCount - 2
 			MyBase.MoveNext()			
 		Next
 		Exit Sub

@@ -1130,16 +1130,16 @@ Public MustInherit Class _InsVincDesp
 
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so cost
-''' grows with Index. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps RowCount
-''' times and ends past the last row. Example: Index 3 on 10 rows makes three MoveNext calls and
-''' ends on the fourth row.
+''' grows with Index. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps
+''' RowCount - 1 times and ends on the last row. Example: Index 3 on 10 rows makes three
+''' MoveNext calls and ends on the fourth row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 	Dim i As Integer
 
 	If Index >= MyBase.RowCount Then
 		MyBase.Rewind()
-		For i = 0 To MyBase.RowCount - 1
+		For i = 0 To MyBase.RowCount - 2
 			MyBase.MoveNext()
 		Next
 		Exit Sub

@@ -355,15 +355,15 @@ Public MustInherit Class _InsumoOrca
 
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward.
-	''' Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps RowCount times, which
-	''' passes the last row. With RowCount 3, Index 2 takes two steps to the third row, and
-	''' Index 5 takes three steps.
+	''' Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps RowCount - 1 times,
+	''' which reaches the last row. With RowCount 3, Index 2 takes two steps to the third row,
+	''' and Index 5 takes two steps.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -818,13 +818,13 @@ Public MustInherit Class _IntegracaoContabilHCM
 	
 	Public Overloads Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount moves RowCount times from the first row, which leaves the
-		' cursor past the last row. For example, with 3 rows and Index 5, three MoveNext calls are
+		' An index at or past RowCount moves RowCount - 1 times from the first row, which leaves
+		' the cursor on the last row. For example, with 3 rows and Index 5, two MoveNext calls are
 		' made.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i As Integer = 0 To MyBase.RowCount-1
+			For i As Integer = 0 To MyBase.RowCount-2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -674,14 +674,14 @@ Public MustInherit Class _IntegracaoEmpresaFilialHCM
     ''' <summary>
     ''' Positions the recordset by counting MoveNext calls from the row Rewind leaves current.
     ''' With 3 rows, Index 2 makes two moves and lands on the third row. Index 3 or more makes
-    ''' three moves, one past the last row. Index 0 or a negative value stays on the row after
-    ''' Rewind. Each call starts over from Rewind, so the cost grows with Index.
+    ''' two moves, to the last row. Index 0 or a negative value stays on the row after Rewind.
+    ''' Each call starts over from Rewind, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Int32
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
             Return

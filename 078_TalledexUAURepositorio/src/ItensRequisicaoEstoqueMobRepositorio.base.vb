@@ -1096,14 +1096,14 @@ Public MustInherit Class _ItensRequisicaoEstoqueMob
  	''' <summary>
  	''' This positions the cursor by walking forward from the first row, so the cost grows with
  	''' Index. Index is zero-based: 0 or a negative value stays on the first row, and 3 ends on the
- 	''' fourth row. Any Index at or past RowCount moves past the last row. With RowCount 5 and Index
- 	''' 7 the loop runs five times and leaves the view at EOF.
+ 	''' fourth row. Any Index at or past RowCount moves to the last row. With RowCount 5 and Index 7
+ 	''' the loop runs four times and leaves the view on the last row.
  	''' </summary>
  	Public Sub Item(ByVal Index As Int32)
     	If Index >= Me.RowCount Then
     		Me.Rewind()
     		Dim ix As Int32
-			For ix = 0 To Me.RowCount - 1
+			For ix = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next 
     	ElseIf Index <= 0 Then

@@ -1378,11 +1378,11 @@ Public Function ColumnNamesCOM() AS ItensVendaHistColumnNames
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward. An
-    ''' Index of 0 or below lands on the first row. An Index at or past RowCount steps RowCount
-    ''' times and leaves the cursor after the last row. Example with RowCount 5: Item(2) makes
-    ''' two MoveNext calls and sits on the third row, while Item(9) makes five calls and sits
-    ''' past the end. With no rows loaded, the first branch applies and nothing moves after
-    ''' Rewind.
+    ''' Index of 0 or below lands on the first row. An Index at or past RowCount steps
+    ''' RowCount - 1 times and leaves the cursor on the last row. Example with RowCount 5:
+    ''' Item(2) makes two MoveNext calls and sits on the third row, while Item(9) makes four
+    ''' calls and sits on the last row. With no rows loaded, the first branch applies and
+    ''' nothing moves after Rewind.
     ''' </summary>
     Public Sub Item(Index As Integer)
         Dim i As Integer
@@ -1390,9 +1390,9 @@ Public Function ColumnNamesCOM() AS ItensVendaHistColumnNames
 
             Me.Rewind()
 
-            ' This steps RowCount times instead of stopping on the last row, which is what
-            ' leaves the cursor past the end rather than on the final row.
-            For i = 0 To Me.RowCount - 1
+            ' This steps RowCount - 1 times, which is what leaves the cursor on the last
+            ' row.
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -269,14 +269,14 @@ Public MustInherit Class _ManifestoEletronicoCondutores
 
 #Region "Estilo ASP"
     ''' <summary>
-    ''' Moves the cursor to a zero-based row index. An index at or past RowCount steps past the last
+    ''' Moves the cursor to a zero-based row index. An index at or past RowCount steps to the last
     ''' row. Zero or a negative index goes to the first row. For example, Index = 3 means rewind and
     ''' then three MoveNext calls, which lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
                 MyBase.Rewind()
-                For i As Integer = 0 To MyBase.RowCount - 1
+                For i As Integer = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
         ElseIf Index <= 0 Then

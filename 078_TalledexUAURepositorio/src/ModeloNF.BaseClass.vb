@@ -337,14 +337,13 @@ Public MustInherit Class _ModeloNF
 	
 	''' <summary>
 	''' Positions the cursor by zero-based index, so Index 3 lands on the fourth row. Index at or
-	''' past RowCount walks past the last row to EOF. Zero or a negative index stays on the first
-	''' row.
+	''' past RowCount walks to the last row. Zero or a negative index stays on the first row.
 	''' </summary>
 	Public Sub Item( ByVal Index As Integer)
 	
 		If Index >= Me.RowCount then
 			Me.Rewind()
-			For i As Integer = 0 to Me.RowCount - 1
+			For i As Integer = 0 to Me.RowCount - 2
 				Me.MoveNext
 			Next
 		ElseIf Index <= 0 Then

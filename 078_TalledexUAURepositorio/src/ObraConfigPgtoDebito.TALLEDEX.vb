@@ -1204,8 +1204,8 @@ Public MustInherit Class _ObraConfigPgtoDebito
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward Index times, so each call costs
 	''' O(Index). With RowCount 3, Index 2 gives Rewind plus two MoveNext calls and lands on the
-	''' third row. Index 5 is clamped to three moves, which leaves the cursor past the last row
-	''' (EOF). Zero or a negative Index gives the first row.
+	''' third row. Index 5 is clamped to two moves, which leaves the cursor on the last row.
+	''' Zero or a negative Index gives the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -1213,9 +1213,8 @@ Public MustInherit Class _ObraConfigPgtoDebito
 
 			MyBase.Rewind()
 
-			' Moves exactly RowCount times, so the cursor always ends past the last row rather
-			' than on it.
-			For z As Integer = 0 To ( MyBase.RowCount -1)
+			' Moves exactly RowCount - 1 times, so the cursor always ends on the last row.
+			For z As Integer = 0 To ( MyBase.RowCount -2)
 
 				MyBase.MoveNext()
 

@@ -823,14 +823,14 @@ End Function
 
 ''' <summary>
 ''' Index is zero-based and counted from the rewound row. Item(2) rewinds and calls MoveNext
-''' twice, landing on the third row. Any Index of RowCount or more steps RowCount times, so with
-''' 3 rows Item(7) steps 3 times. Zero or a negative Index only rewinds.
+''' twice, landing on the third row. Any Index of RowCount or more steps RowCount - 1 times, so
+''' with 3 rows Item(7) steps 2 times. Zero or a negative Index only rewinds.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 	Dim i As Integer
 	If Index >= Me.RowCount Then
 		Me.Rewind()
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 	ElseIf Index <= 0 Then

@@ -850,11 +850,11 @@ Public MustInherit Class _OcorrenciaVinculo
 
         ' Positions the cursor by zero-based index by rewinding and stepping forward. For
         ' example, with RowCount 5, Index 2 makes two MoveNext calls and lands on the third
-        ' row. Index 7 makes five calls and ends at EOF. Zero or a negative index stays on the
-        ' first row.
+        ' row. Index 7 makes four calls and ends on the last row. Zero or a negative index
+        ' stays on the first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For I = 0 To Me.RowCount - 1
+            For I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

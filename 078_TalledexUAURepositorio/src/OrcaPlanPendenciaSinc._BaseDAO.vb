@@ -873,12 +873,12 @@ Public MustInherit Class _OrcaPlanPendenciaSinc
 
 		Dim i As Integer
 
-		' When Index is at or past the row count, the cursor takes RowCount steps from the first
-		' row and ends past the last row, instead of failing. For example, with 3 rows and Index 5
-		' it makes 3 moves.
+		' When Index is at or past the row count, the cursor takes RowCount - 1 steps from the
+		' first row and ends on the last row, instead of failing. For example, with 3 rows and
+		' Index 5 it makes 2 moves.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

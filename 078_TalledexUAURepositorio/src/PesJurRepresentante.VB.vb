@@ -413,11 +413,11 @@ Partial Public MustInherit Class _PesJurRepresentante
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index at or past RowCount steps once for every row, which leaves the view past
-        ' the last row rather than on it.
+        ' An index at or past RowCount steps once for every row after the first, which
+        ' leaves the view on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

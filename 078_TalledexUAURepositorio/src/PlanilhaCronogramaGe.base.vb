@@ -801,15 +801,15 @@ Public MustInherit Class _PlanilhaCronogramaGe
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. Zero
-    ''' or a negative Index stays on the first row. Index &gt;= RowCount steps RowCount times, one
-    ''' move past the last row. Example: with 5 rows, Item(2) makes two moves and stops on the third
-    ''' row, while Item(9) makes five moves.
+    ''' or a negative Index stays on the first row. Index &gt;= RowCount steps RowCount - 1 times,
+    ''' to the last row. Example: with 5 rows, Item(2) makes two moves and stops on the third row,
+    ''' while Item(9) makes four moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -642,13 +642,12 @@ End Class
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' This check comes first. An index at or beyond RowCount makes as many moves as there are
-        ' rows, which ends past the last row instead of at it. With RowCount 0 the loop runs no
-        ' times.
+        ' This check comes first. An index at or beyond RowCount makes one move fewer than there
+        ' are rows, which ends on the last row. With RowCount 0 the loop runs no times.
         If Index >= Me.RowCount Then
         
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
             

@@ -344,14 +344,14 @@ Public MustInherit Class _ProvDescCalcReajuste
     ''' <summary>
     ''' Moves the cursor to a zero-based row. Index 3 means three MoveNext calls from the first
     ''' row, landing on the fourth. Zero or a negative value stays on the first row. Index &gt;=
-    ''' RowCount takes RowCount steps, ending one past the last row.
+    ''' RowCount takes RowCount - 1 steps, ending on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         Dim contador As Integer            
         If Index >= Me.RowCount Then
     
             Me.Rewind()
-            For contador = 0 To (Me.RowCount - 1)
+            For contador = 0 To (Me.RowCount - 2)
             
                 Me.MoveNext()
             Next

@@ -799,13 +799,13 @@ Public MustInherit Class _QualificacaoFornecedor
 
 	Public Sub Item(ByVal Index As Integer)
 	
-		' An index at or past RowCount walks RowCount steps from the first row, which leaves the
-		' cursor past the last row. For example, with 5 rows Item(7) moves 5 times and ends at
-		' EOF.
+		' An index at or past RowCount walks RowCount - 1 steps from the first row, which leaves
+		' the cursor on the last row. For example, with 5 rows Item(7) moves 4 times and ends on
+		' the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind
 					
-			For i As Integer = 0 To Me.RowCount-1
+			For i As Integer = 0 To Me.RowCount-2
 				Me.MoveNext()		
 			Next
 		ElseIf Index <= 0 Then

@@ -457,15 +457,15 @@ End Function
 
 	''' <summary>
 	''' Positions the cursor by stepping forward from the first row. An index of 0 or less goes
-	''' to the first row. An index of RowCount or more steps RowCount times. For example, Index
-	''' 2 means Rewind followed by two MoveNext calls.
+	''' to the first row. An index of RowCount or more steps RowCount - 1 times. For example,
+	''' Index 2 means Rewind followed by two MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

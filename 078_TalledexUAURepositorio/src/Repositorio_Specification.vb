@@ -745,13 +745,13 @@ Public MustInherit Class _EstruturaPlanTotal
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Example with
 	''' 10 rows: Index 0 or -2 gives the first row, Index 3 makes three moves and gives the fourth
-	''' row, and Index 10 or more makes ten moves and leaves the cursor past the last row.
+	''' row, and Index 10 or more makes nine moves and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -632,13 +632,13 @@ Protected Overrides Function GetIdentityField() As String
    ''' <summary>
    ''' Positions the cursor by rewinding and stepping forward Index times. With RowCount 3, Item(2)
    ''' stops on the third row, Item(0) or any negative index stops on the first, and Item(3) or
-   ''' higher steps three times to land past the last row.
+   ''' higher steps twice to land on the last row.
    ''' </summary>
    Public Overloads Sub Item( Index As Integer ) 
 
          If Index >= Me.RowCount Then
            Me.Rewind()
-           For i As Integer = 0 To Me.RowCount-1
+           For i As Integer = 0 To Me.RowCount-2
                MyBase.MoveNext
            Next
            Exit Sub

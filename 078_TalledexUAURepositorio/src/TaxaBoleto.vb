@@ -578,11 +578,11 @@ Public MustInherit Class _TaxaBoleto
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' Any index at or beyond RowCount rewinds and then moves RowCount times, which leaves the
-        ' cursor past the last row. With 5 rows, Index 5 or 9 both end past the fifth row.
+        ' Any index at or beyond RowCount rewinds and then moves RowCount - 1 times, which leaves
+        ' the cursor on the last row. With 5 rows, Index 5 or 9 both end on the fifth row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1331,11 +1331,11 @@ End Function
 Public Sub Item(ByVal Index As Integer)
 
 
-    ' An Index at or past RowCount rewinds and steps RowCount times, leaving the cursor past
-    ' the last row. For example, RowCount 3 with Index 7 does three MoveNext calls.
+    ' An Index at or past RowCount rewinds and steps RowCount - 1 times, leaving the cursor
+    ' on the last row. For example, RowCount 3 with Index 7 does two MoveNext calls.
     If (Index >= Me.RowCount) Then
         Me.Rewind()
-        For i As Integer = 0 To Me.RowCount - 1
+        For i As Integer = 0 To Me.RowCount - 2
             Me.MoveNext()
         Next
         Exit Sub

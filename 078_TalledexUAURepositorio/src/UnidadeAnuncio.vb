@@ -806,14 +806,14 @@ Public MustInherit Class _UnidadeAnuncio
 
 	''' <summary>
 	''' Moves the cursor by rewinding and then stepping forward, so the cost grows with Index. With
-	''' RowCount 5, Index 2 makes two MoveNext calls and lands on the third row. Index 7 makes five
-	''' calls and leaves the cursor past the last row (EOF). Index 0 or a negative value leaves it
-	''' on the first row.
+	''' RowCount 5, Index 2 makes two MoveNext calls and lands on the third row. Index 7 makes four
+	''' calls and leaves the cursor on the last row. Index 0 or a negative value leaves it on the
+	''' first row.
 	''' </summary>
 	public Sub Item(Index as Integer)
 		IF (Index >= Me.RowCount) then
 			Me.Rewind() 
-			FOR i as System.int32 = 0 to Me.RowCount - 1
+			FOR i as System.int32 = 0 to Me.RowCount - 2
 				Me.MoveNext()
 			NEXT
 		ElseIf (Index <= 0) then 

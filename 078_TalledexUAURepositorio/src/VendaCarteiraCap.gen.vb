@@ -294,13 +294,13 @@ Public MustInherit Class _VendaCarteiraCap
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index. For example, Index 2 rewinds and then
 	''' moves twice, landing on the third row. Index 0 or below stays on the first row. Index equal
-	''' to or above RowCount moves RowCount times, which leaves the cursor past the last row.
+	''' to or above RowCount moves RowCount - 1 times, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -2073,11 +2073,11 @@ Public MustInherit Class _Abastecimento
 	Public Sub Item(Index As Integer)
 		Dim i As Integer
 
-		' An index at or past the row count advances RowCount times from the start, one step
-		' beyond the last zero-based index.
+		' An index at or past the row count advances RowCount - 1 times from the start, to
+		' the last zero-based index.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

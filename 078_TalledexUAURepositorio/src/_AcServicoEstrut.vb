@@ -714,16 +714,16 @@ End Function
 
 	''' <summary>
 	''' Moves the cursor by rewinding and then stepping forward Index times. Index 0 or below gives
-	''' the first row. Index at or past RowCount steps RowCount times and so ends past the last row,
-	''' at EOF. For example, with RowCount 3, Index 2 lands on the third row and Index 5 lands at
-	''' EOF.
+	''' the first row. Index at or past RowCount steps RowCount - 1 times and so ends on the last
+	''' row. For example, with RowCount 3, Index 2 lands on the third row and Index 5 lands on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

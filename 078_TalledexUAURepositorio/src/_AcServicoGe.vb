@@ -796,12 +796,12 @@ Public MustInherit Class _AcServicoGe
     ''' </summary>
     Public sub Item(ByVal Index As Integer)
 
-        ' For an Index at or past RowCount, the loop moves RowCount times from the start and
-        ' leaves the cursor past the last row. With 3 rows and Index 5, it makes three moves
-        ' and the cursor ends at EOF.
+        ' For an Index at or past RowCount, the loop moves RowCount - 1 times from the start
+        ' and leaves the cursor on the last row. With 3 rows and Index 5, it makes two moves
+        ' and the cursor ends on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Elseif Index <= 0

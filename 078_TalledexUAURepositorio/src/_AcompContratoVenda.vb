@@ -615,16 +615,16 @@ Public MustInherit Class _AcompContratoVenda
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row. Index is zero-based:
     ''' with 3 rows, Index 2 makes two moves and lands on the third row. Index 0 or any negative
-    ''' value stays on the first row. Index 3 or more makes RowCount moves, which leaves the cursor
-    ''' past the last row. Each call starts again from the first row, so walking n rows this way
-    ''' costs about n²/2 moves.
+    ''' value stays on the first row. Index 3 or more makes RowCount - 1 moves, which leaves the
+    ''' cursor on the last row. Each call starts again from the first row, so walking n rows this
+    ''' way costs about n²/2 moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
-        ' Any index at or beyond RowCount takes this branch, so the cursor ends after the last row
+        ' Any index at or beyond RowCount takes this branch, so the cursor ends on the last row
         ' instead of raising an error.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

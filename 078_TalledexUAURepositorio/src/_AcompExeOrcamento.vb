@@ -546,7 +546,7 @@ Public MustInherit Class _AcompExeOrcamento
     ''' <summary>
     ''' Positions the cursor by counting steps from the first row. An Index of 0 or below goes to
     ''' the first row. Index 2 rewinds and steps twice, landing on the third row. An Index equal to
-    ''' or beyond RowCount steps RowCount times and so ends past the last row. Every call starts
+    ''' or beyond RowCount steps RowCount - 1 times and so ends on the last row. Every call starts
     ''' again from the first row, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -554,7 +554,7 @@ Public MustInherit Class _AcompExeOrcamento
         If (Index >= Me.RowCount()) Then
 
             Me.Rewind()
-            For n As Integer = 0 To Me.RowCount - 1
+            For n As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -2794,11 +2794,11 @@ Public Overridable Property CodGeral_aec() As Int32
     ''' </summary>
     Public Sub [Item](byval Index as integer)
         Dim cont as integer
-        ' An Index at or beyond RowCount steps RowCount times from the first row, leaving the
-        ' cursor past the last row. For RowCount 5 and Index 7 it makes 5 moves.
+        ' An Index at or beyond RowCount steps RowCount - 1 times from the first row, leaving
+        ' the cursor on the last row. For RowCount 5 and Index 7 it makes 4 moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For cont = 0 to Me.RowCount - 1
+            For cont = 0 to Me.RowCount - 2
                 Me.MoveNext()
             Next
         Elseif Index <= 0 Then

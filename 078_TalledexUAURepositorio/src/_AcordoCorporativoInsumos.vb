@@ -710,12 +710,12 @@ Public MustInherit Class _AcordoCorporativoInsumos
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or above RowCount steps RowCount times from the first row, which leaves the
-        ' cursor one past the last row. For example, RowCount 5 and Index 7 gives five MoveNext
+        ' An Index at or above RowCount steps RowCount - 1 times from the first row, which leaves
+        ' the cursor on the last row. For example, RowCount 5 and Index 7 gives four MoveNext
         ' calls.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

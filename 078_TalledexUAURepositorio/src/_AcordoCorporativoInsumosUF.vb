@@ -655,12 +655,12 @@ Public MustInherit Class _AcordoCorporativoInsumosUF
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount steps RowCount times and leaves the cursor past the
-        ' last row. With 3 rows and Index 5, MoveNext is called three times.
+        ' An index at or past RowCount steps RowCount - 1 times and leaves the cursor on
+        ' the last row. With 3 rows and Index 5, MoveNext is called twice.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

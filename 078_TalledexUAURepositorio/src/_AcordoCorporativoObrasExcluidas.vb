@@ -761,11 +761,11 @@ Public MustInherit Class _AcordoCorporativoObrasExcluidas
 	Public Sub Item (ByVal Index As Integer)
 	   Dim i As Integer
 	   
-	   ' An Index at or past RowCount moves RowCount times from the first row, leaving the cursor
-	   ' past the last row. For RowCount 3 and Index 7, that is three MoveNext calls.
+	   ' An Index at or past RowCount moves RowCount - 1 times from the first row, leaving the
+	   ' cursor on the last row. For RowCount 3 and Index 7, that is two MoveNext calls.
 	   If Not Index < Me.RowCount Then
 		 Me.Rewind()
-		 For i = 0 To Me.RowCount - 1
+		 For i = 0 To Me.RowCount - 2
 		   Me.MoveNext()
          Next
          Return

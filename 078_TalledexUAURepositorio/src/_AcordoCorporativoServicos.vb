@@ -523,13 +523,13 @@ Public MustInherit Class _AcordoCorporativoServicos
     Public Sub Item(Index As Integer)
     
     
-        ' Any index at or beyond RowCount steps RowCount times from the first row. Index 0 or
-        ' below stays on the first row.
+        ' Any index at or beyond RowCount steps RowCount - 1 times from the first row. Index
+        ' 0 or below stays on the first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
             ' The loop counter is not declared, so it relies on Option Infer, or on Option Strict
             ' Off with late binding.
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next    
             

@@ -1045,7 +1045,7 @@ Public MustInherit Class _AcordoCorporativoServicosUF
 		''' <summary>
 		''' Positions the cursor by zero-based index with clamping. For example, with 3 rows, Index
 		''' 2 moves twice to the third row. Index 0 or a negative index stays on the first row.
-		''' Index 3 or more makes 3 moves and ends past the last row.
+		''' Index 3 or more makes 2 moves and ends on the last row.
 		''' </summary>
 		Public Sub Item(byval Index As Integer)
 		
@@ -1054,7 +1054,7 @@ Public MustInherit Class _AcordoCorporativoServicosUF
 			If Index >= Me.RowCount() Then
 				Me.Rewind()
 
-				For x = 0 To Me.RowCount()-1
+				For x = 0 To Me.RowCount()-2
 					Me.MoveNext
 				Next
 				

@@ -497,13 +497,13 @@ Public MustInherit Class _AcordoListaPrecoReferencia
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index.
     ''' Index 2 rewinds and moves twice, landing on the third row. Zero or a negative index
-    ''' stays on the first row. An index of RowCount or more steps once past the last row.
+    ''' stays on the first row. An index of RowCount or more steps to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

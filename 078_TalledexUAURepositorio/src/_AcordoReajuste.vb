@@ -483,7 +483,7 @@ Public MustInherit Class _AcordoReajuste
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
     ''' of 0 or less gives the first row. Index 3 steps three times and lands on the fourth row.
-    ''' An Index at or past RowCount steps RowCount times and leaves the cursor past the last
+    ''' An Index at or past RowCount steps RowCount - 1 times and leaves the cursor on the last
     ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
@@ -492,7 +492,7 @@ Public MustInherit Class _AcordoReajuste
 
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
             Next

@@ -1077,12 +1077,12 @@ Public MustInherit Class _AcresDescMedicao
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index. Index 3 rewinds and steps forward three times,
     ''' landing on the fourth row. Zero or a negative index leaves the cursor on the first row. An
-    ''' index of RowCount or more steps past every row, leaving the cursor after the last one.
+    ''' index of RowCount or more steps to the last row, leaving the cursor there.
     ''' </summary>
     public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind
-            For i as Integer = 0 To Me.RowCount - 1
+            For i as Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         else		

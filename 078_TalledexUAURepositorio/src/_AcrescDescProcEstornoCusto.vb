@@ -175,8 +175,8 @@ Public MustInherit Class _AcrescDescProcEstornoCusto
     ''' <summary>
     ''' Positions the cursor by walking from the start, so the cost grows with Index. Index 0 or
     ''' any negative value stays on the first row. Index 2 calls MoveNext twice and lands on the
-    ''' third row. Index at or beyond RowCount walks all rows. With RowCount 3 and Index 5 there
-    ''' are three moves, which leaves the cursor past the last row.
+    ''' third row. Index at or beyond RowCount walks to the last row. With RowCount 3 and Index
+    ''' 5 there are two moves, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -186,7 +186,7 @@ Public MustInherit Class _AcrescDescProcEstornoCusto
 
             MyBase.Rewind()
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -490,7 +490,7 @@ Public MustInherit Class _AcrescDescProcIntegracao
     ''' <summary>
     ''' Positions the recordset on the zero-based row Index. For example, Index 2 rewinds and then
     ''' moves twice, landing on the third row. Index of 0 or less gives the first row. Index equal
-    ''' to or above RowCount steps past the last row, leaving the view at EOF.
+    ''' to or above RowCount steps to the last row.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
 
@@ -498,9 +498,8 @@ Public MustInherit Class _AcrescDescProcIntegracao
 
             MyBase.Rewind()
 
-            ' Steps RowCount times from the first row. That is one move past the last row, which
-            ' is EOF.
-            For i As Integer = 0 To Me.RowCount - 1
+            ' Steps RowCount - 1 times from the first row. That reaches the last row.
+            For i As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

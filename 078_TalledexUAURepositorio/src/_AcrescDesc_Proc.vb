@@ -1485,26 +1485,25 @@ Public MustInherit Class _AcrescDesc_Proc
     ''' <summary>
     ''' Puts the cursor on the zero-based row Index by rewinding and then stepping forward one
     ''' row at a time, so the cost grows with Index. Any Index at or beyond RowCount leaves the
-    ''' cursor after the last row with EOF set. With RowCount 3 and Index 5, it makes three
-    ''' MoveNext calls and stops at EOF. Any Index of zero or below lands on the first row.
+    ''' cursor on the last row. With RowCount 3 and Index 5, it makes two MoveNext calls and
+    ''' stops on the last row. Any Index of zero or below lands on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         Dim i As Integer
 
-        ' Past the end, the cursor steps exactly RowCount times so it sits after the last row.
-        ' Reads there see EOF, and a new row can follow.
+        ' Past the end, the cursor steps exactly RowCount - 1 times so it sits on the last
+        ' row.
         If (Index >= MyBase.RowCount) Then
             'Joga o ponteiro para o final da tabela, 
             'para que o GetItem possa criar um novo registro 
             'e depois posicionar no 1o registro vazio 
             'VAZIO para gerar um Posicionamento correto devido a tabela vazia. 
-            'Mas tem o EOF setado true para nao conseguir ler os dados do registro novo.
             MyBase.Rewind()
 
             ' With RowCount 0 this loop runs no times, and the cursor stays where Rewind left
             ' it.
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -691,12 +691,12 @@ Public MustInherit Class _AdContSi
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or past RowCount moves the cursor past the last row, leaving it at EOF. An
-		' index of zero or less stops on the first row. Any other index k moves k times from the
-		' first row, so Index 3 lands on the fourth row.
+		' An index at or past RowCount moves the cursor to the last row. An index of zero or
+		' less stops on the first row. Any other index k moves k times from the first row, so
+		' Index 3 lands on the fourth row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -2251,12 +2251,12 @@ Public MustInherit Class _AdContSiMed
 	''' </summary>
 	''' <param name="Index">The Index position.</param>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or past RowCount moves RowCount times from the first row, leaving the
-		' cursor past the last row (EOF). With RowCount 3 and Index 5, three MoveNext calls
-		' leave it at EOF.
+		' An Index at or past RowCount moves RowCount - 1 times from the first row, leaving
+		' the cursor on the last row. With RowCount 3 and Index 5, two MoveNext calls leave
+		' it on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind ()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext ()
 			Next
 			Return

@@ -1337,11 +1337,10 @@ Public MustInherit Class _AdiantamentoContrato
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
         
-        ' An Index at or past RowCount walks past the last row, leaving the cursor after the end
-        ' rather than on the final row.
+        ' An Index at or past RowCount walks to the last row, leaving the cursor there.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For track as Integer = 0 To RowCount - 1
+            For track as Integer = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next track
         ElseIf Index <= 0 Then

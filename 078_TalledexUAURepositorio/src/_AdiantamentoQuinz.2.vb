@@ -618,14 +618,14 @@ Partial Public MustInherit Class _AdiantamentoQuinz
     ''' first row, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps RowCount times and leaves the cursor beyond the
-        ' last row. For example, with RowCount 5 there are five MoveNext calls.
+        ' An index at or past RowCount steps RowCount - 1 times and leaves the cursor on the
+        ' last row. For example, with RowCount 5 there are four MoveNext calls.
         If Index >= MyBase.RowCount Then
             ' Rewind first so the stepping count starts from the first row, whatever the
             ' current position is.
             MyBase.Rewind()
             ' Go to the end of the list
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -788,12 +788,12 @@ Public MustInherit Class _AdicTempoServ
 #Region "Foreign Key Joins"
 	Public Sub Item(ByVal Index As Integer)
 		' Each call rewinds first, so the result never depends on where the cursor was. With
-		' RowCount = 3, Index 5 makes three MoveNext calls and leaves the cursor past the last row
-		' (EOF). Index 2 makes two calls and lands on the third row. Any Index of 0 or below lands
-		' on the first row.
+		' RowCount = 3, Index 5 makes two MoveNext calls and leaves the cursor on the last row.
+		' Index 2 makes two calls and lands on the third row. Any Index of 0 or below lands on the
+		' first row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

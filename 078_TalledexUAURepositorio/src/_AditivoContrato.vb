@@ -1274,14 +1274,14 @@ Public Overridable Property s_Empresa_Aditivo As String
   ''' <summary>
   ''' Positions the cursor by zero-based index. Index 3 does three MoveNext calls and lands on the
   ''' fourth row. Zero or a negative index rewinds to the first row. An index of RowCount or more
-  ''' moves past the last row, to EOF.
+  ''' moves to the last row.
   ''' </summary>
   Public Sub Item(Index As Integer)
 	  Dim ContRow As Integer
 	   If Index >= Me.RowCount Then
 		  MyBase.Rewind
-		  ' RowCount moves from the first row leave the cursor after the last row, not on it.
-		  For ContRow = 0 To Me.RowCount - 1
+		  ' RowCount - 1 moves from the first row leave the cursor on the last row.
+		  For ContRow = 0 To Me.RowCount - 2
 			 MyBase.MoveNext
 		  Next
 	   ElseIf Index <= 0 Then

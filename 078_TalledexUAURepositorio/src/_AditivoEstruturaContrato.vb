@@ -1418,13 +1418,13 @@ Public MustInherit Class _AditivoEstruturaContrato
 	''' <summary>
 	''' Index is zero-based: Index 3 on a 10-row recordset rewinds, then moves next three times to
 	''' the fourth row. Index 0 or negative leaves the cursor on the first row. Index at or beyond
-	''' RowCount moves RowCount times, leaving the cursor past the last row (EOF), not on it.
+	''' RowCount moves RowCount - 1 times, leaving the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -983,7 +983,7 @@ Public MustInherit Class _AditivoItensContrato
 	''' <summary>
 	''' Positions the cursor by zero-based index, counting from the first row. Index 0 or below
 	''' stays on the first row. Index 2 of 5 rows makes two moves and lands on the third row. Index
-	''' 5 or more makes RowCount moves, one past the last row.
+	''' 5 or more makes RowCount - 1 moves, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
@@ -992,7 +992,7 @@ Public MustInherit Class _AditivoItensContrato
         ' and the cursor is only rewound.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -419,7 +419,7 @@ Public MustInherit Class _AgrupRelacionamento
 	
 	''' <summary>
 	''' This positions the cursor on a zero-based row. For example, with RowCount 3, Index 1 makes
-	''' one MoveNext to the second row. Index 5 makes three MoveNext calls, past the last row, and
+	''' one MoveNext to the second row. Index 5 makes two MoveNext calls, to the last row, and
 	''' Index 0 or below stays on the first row.
 	''' </summary>
 	Public Overloads Sub Item(ByVal Index As Integer)
@@ -427,7 +427,7 @@ Public MustInherit Class _AgrupRelacionamento
 		If Index >= Me.RowCount Then
 			'Item nao existe
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

@@ -1512,14 +1512,14 @@ Public MustInherit Class _AjusteApuracaoICMS
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index. It rewinds and steps forward each time, so
 	''' the cost grows with Index. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps
-	''' RowCount times and leaves the cursor past the last row.
+	''' RowCount - 1 times and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				MoveNext()
 			Next
 

@@ -560,17 +560,17 @@ Public MustInherit Class _AjusteApuracaoICMSNotasFiscaisEnt
 	
     ''' <summary>
     ''' Index is zero-based: Index 3 rewinds and moves three times, ending on the fourth row. Index
-    ''' 0 or below lands on the first row. Index equal to or above RowCount moves RowCount times
-    ''' from the start, leaving the cursor past the last row. Every call walks from the first row,
-    ''' so the cost grows with Index.
+    ''' 0 or below lands on the first row. Index equal to or above RowCount moves RowCount - 1
+    ''' times from the start, leaving the cursor on the last row. Every call walks from the first
+    ''' row, so the cost grows with Index.
     ''' </summary>
     Sub Item(ByVal Index As Int32)
     
-        ' RowCount moves from the first row take the cursor past the last row, not onto it.
+        ' RowCount - 1 moves from the first row take the cursor to the last row.
         if Index >= Me.RowCount then
             Me.Rewind()
             
-            For index2 As Integer = 0 To Me.RowCount-1
+            For index2 As Integer = 0 To Me.RowCount-2
                 Me.MoveNext()
             Next
                             

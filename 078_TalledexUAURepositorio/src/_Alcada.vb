@@ -924,9 +924,9 @@ Public MustInherit Class _Alcada
 
 	''' <summary>
 	''' Moves to a zero-based row by rewinding and stepping forward, so each call costs Index moves.
-	''' Zero and negative values land on the first row. An index at or past RowCount makes RowCount
-	''' moves and ends one step past the last row. For example, with 3 rows Item(2) makes two moves
-	''' and lands on the third row, while Item(5) makes three and passes the end.
+	''' Zero and negative values land on the first row. An index at or past RowCount makes
+	''' RowCount - 1 moves and ends on the last row. For example, with 3 rows Item(2) makes two
+	''' moves and lands on the third row, while Item(5) makes two and also lands on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -935,7 +935,7 @@ Public MustInherit Class _Alcada
 			Rewind()
 
 			Dim i As Integer = 0
-			while (i < RowCount())
+			while (i < RowCount() - 1)
 				MoveNext()
 				i = i + 1
 			End While

@@ -227,13 +227,13 @@ Public MustInherit Class _AmbInsApoFunc
 
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. An Index at or beyond RowCount steps
-	''' past every row. Zero or a negative Index leaves the cursor on the first row. Each call costs
-	''' up to RowCount moves.
+	''' to the last row. Zero or a negative Index leaves the cursor on the first row. Each call
+	''' costs up to RowCount moves.
 	''' </summary>
 	Public sub Item( ByVal Index as integer )
 		If Not (Index < Me.RowCount) Then
 			Me.Rewind
-			For i as Integer = 0 to Me.RowCount - 1
+			For i as Integer = 0 to Me.RowCount - 2
 				Me.MoveNext
 			Next
 		Elseif Index > 0 Then

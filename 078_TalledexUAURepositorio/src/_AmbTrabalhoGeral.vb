@@ -295,12 +295,13 @@ Public MustInherit Class _AmbTrabalhoGeral
 	
 	Public Sub Item(ByVal Index As Integer)
 	
-		' Index is zero-based. An Index at or past RowCount moves RowCount times from the first
-		' row, leaving the cursor after the last row. Zero or negative goes to the first row.
+		' Index is zero-based. An Index at or past RowCount moves RowCount - 1 times from the
+		' first row, leaving the cursor on the last row. Zero or negative goes to the first
+		' row.
 		' Index 2 does two MoveNext calls and lands on the third row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For x As Integer = 0 To MyBase.RowCount - 1
+			For x As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext
 			Next
 		ElseIf Index <= 0 Then

@@ -1241,8 +1241,8 @@ End Class
 
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
-	''' Index at or beyond RowCount steps past the last row. For example, with RowCount 5 and Index
-	''' 7 it makes 5 moves and ends past the end. Index 0 or below lands on the first row. Index 2
+	''' Index at or beyond RowCount steps to the last row. For example, with RowCount 5 and Index 7
+	''' it makes 4 moves and ends on the last row. Index 0 or below lands on the first row. Index 2
 	''' rewinds, makes two moves and lands on the third row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
@@ -1251,7 +1251,7 @@ End Class
 		' Index including 0 takes this path, and the loop body never runs.
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i	
 			Return

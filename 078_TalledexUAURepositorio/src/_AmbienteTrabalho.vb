@@ -1486,8 +1486,8 @@ Public MustInherit Class _AmbienteTrabalho
     ''' <summary>
     ''' Moves the recordset to the row at a zero-based index. It rewinds and then steps forward,
     ''' so the cost grows with the index. An index of zero or below lands on the first row. An
-    ''' index at or past RowCount steps RowCount times and leaves the cursor past the last row.
-    ''' With 3 rows, Item(1) stops on the second row and Item(5) ends past the third.
+    ''' index at or past RowCount steps RowCount - 1 times and leaves the cursor on the last
+    ''' row. With 3 rows, Item(1) stops on the second row and Item(5) ends on the third.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -1511,9 +1511,9 @@ Public MustInherit Class _AmbienteTrabalho
             MyBase.Rewind()
 
             Dim c As Integer = 0
-            ' This runs RowCount times, one step more than the last valid index, so the cursor
-            ' ends past the final row rather than on it.
-            Do While c <= (MyBase.RowCount - 1)
+            ' This runs RowCount - 1 times, as many as the last valid index, so the cursor
+            ' ends on the last row.
+            Do While c <= (MyBase.RowCount - 2)
                 MyBase.MoveNext()
                 c = c + 1
             Loop

@@ -666,8 +666,8 @@ Partial Public MustInherit Class _AnexoOld
 
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index. An Index at or past RowCount leaves it
-    ''' past the last row. An Index of 0 or less leaves it on the first row. Index 2 steps
-    ''' forward twice.
+    ''' on the last row. An Index of 0 or less leaves it on the first row. Index 2 steps forward
+    ''' twice.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
@@ -676,7 +676,7 @@ Partial Public MustInherit Class _AnexoOld
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            count = Me.RowCount - 1
+            count = Me.RowCount - 2
 
             For i = 0 To count
                 Me.MoveNext()

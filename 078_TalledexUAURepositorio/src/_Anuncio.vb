@@ -588,14 +588,14 @@ Public MustInherit Class _Anuncio
     ''' <summary>
     ''' Positions the cursor by stepping from the first row. An Index of 0 or below lands on the
     ''' first row. An Index of 3 rewinds and calls MoveNext three times, reaching the fourth
-    ''' row. Any Index at or past RowCount takes RowCount steps, ending one past the last row.
+    ''' row. Any Index at or past RowCount takes RowCount - 1 steps, ending on the last row.
     ''' The cost grows with Index.
     ''' </summary>
     Public Sub Item(Index As Int32)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Int32 = 0 To Me.RowCount - 1
+            For i As Int32 = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

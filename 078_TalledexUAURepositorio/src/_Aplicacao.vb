@@ -1506,12 +1506,12 @@ End Function
 ''' row, so the cost grows with Index.
 ''' </summary>
 Public Sub Item(Index as Integer)
-	' An index at or past RowCount steps RowCount times, leaving the cursor one past the last row
-	' instead of raising an error. With 5 rows, Index 9 ends after row 5.
+	' An index at or past RowCount steps RowCount - 1 times, leaving the cursor on the last row
+	' instead of raising an error. With 5 rows, Index 9 ends on row 5.
 	if (Index >= Me.RowCount) then
 		Me.Rewind
  		Dim i as Integer 
- 		For i=0 To Me.RowCount - 1
+ 		For i=0 To Me.RowCount - 2
  			Me.MoveNext
  		Next
  		Exit sub   		

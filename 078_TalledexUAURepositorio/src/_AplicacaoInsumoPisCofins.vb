@@ -337,15 +337,16 @@ Public MustInherit Class _AplicacaoInsumoPisCofins
     ''' <summary>
     ''' Moves to the zero-based row Index by rewinding and stepping forward, so each call costs up
     ''' to RowCount moves. An Index of 0 or below stays on the first row. An Index at or beyond
-    ''' RowCount steps RowCount times, which goes past the last row. Example: with 3 rows, Item(2)
-    ''' makes two moves to the third row, and Item(5) makes three moves to the end.
+    ''' RowCount steps RowCount - 1 times, which goes to the last row. Example: with 3 rows,
+    ''' Item(2) makes two moves to the third row, and Item(5) makes two moves, also to the third
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2660,15 +2660,14 @@ Public MustInherit Class _AplicacaoProdInsumo : Inherits SqlClientEntity
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With 5
     ''' rows, Index 3 rewinds and calls MoveNext 3 times, which lands on the fourth row. Index 0
-    ''' or any negative value stays on the first row. Index 5 or more steps 5 times and leaves
-    ''' the cursor past the last row, at EOF.
+    ''' or any negative value stays on the first row. Index 5 or more steps 4 times and leaves
+    ''' the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' Out-of-range indexes are not rejected. The cursor ends past the last row, so callers
-        ' must check EOF before reading fields.
+        ' Out-of-range indexes are not rejected. The cursor ends on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For index1 As Integer = 0 To Me.RowCount - 1 Step 1
+            For index1 As Integer = 0 To Me.RowCount - 2 Step 1
                 Me.MoveNext()
             Next
             Return

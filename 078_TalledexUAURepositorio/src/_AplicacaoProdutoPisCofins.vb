@@ -996,14 +996,14 @@ Public MustInherit Class _AplicacaoProdutoPisCofins
     ''' linear in the row count.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' When Index is at or past the end, the cursor is stepped RowCount times, which leaves
-        ' it past the last row. For example, with RowCount 3 and Index 5, it rewinds and then
-        ' takes 3 steps.
+        ' When Index is at or past the end, the cursor is stepped RowCount - 1 times, which
+        ' leaves it on the last row. For example, with RowCount 3 and Index 5, it rewinds and
+        ' then takes 2 steps.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

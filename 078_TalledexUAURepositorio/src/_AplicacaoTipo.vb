@@ -312,14 +312,14 @@ Public MustInherit Class _AplicacaoTipo
 	''' Moves the cursor to the row at the zero-based Index by rewinding and stepping forward, so
 	''' each call costs up to RowCount moves. Out-of-range values are clamped rather than rejected.
 	''' For example, with RowCount = 3, Item(1) stops on the second row, Item(-2) stops on the first
-	''' row and Item(7) steps three times, past the last row.
+	''' row and Item(7) steps twice, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 	
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

@@ -659,11 +659,11 @@ Partial Public MustInherit Class _AprovEmissao
     ''' Zero or a negative value lands on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
-	' An index at or beyond RowCount steps RowCount times, which moves past the last row instead
-	' of raising an error.
+	' An index at or beyond RowCount steps RowCount - 1 times, which moves to the last row
+	' instead of raising an error.
 	If Index >= RowCount then
 			Rewind()
-			For i As Integer = 0 To RowCount-1
+			For i As Integer = 0 To RowCount-2
 				MoveNext()
 			Next
 	ElseIf Index <= 0 then

@@ -624,13 +624,13 @@ Partial Public MustInherit Class _AprovEmpDepartamento
     ''' <summary>
     ''' Positions the cursor by zero-based index. Index 2 rewinds and calls MoveNext twice, landing
     ''' on the third row. Index 0 or below stays on the first row. Index at or above RowCount steps
-    ''' past the last row: with RowCount 3, Index 5 makes three MoveNext calls.
+    ''' to the last row: with RowCount 3, Index 5 makes two MoveNext calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -1007,14 +1007,14 @@ Partial Public MustInherit Class _AprovacaoAcordoCorporativo
     ''' <summary>
     ''' Positions the cursor by rewinding and then stepping forward, so the cost grows with Index.
     ''' Index is zero-based: Index 2 rewinds and calls MoveNext twice. An Index of 0 or less stays
-    ''' on the first row. An Index at or past RowCount steps RowCount times, so RowCount 3 gives
-    ''' three moves.
+    ''' on the first row. An Index at or past RowCount steps RowCount - 1 times, so RowCount 3
+    ''' gives two moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
         If Index >= (Me.RowCount) Then
             Me.Rewind()
-            Dim MoveCount As Integer = Me.RowCount - 1
+            Dim MoveCount As Integer = Me.RowCount - 2
             For i As Integer = 0 To MoveCount
                 Me.MoveNext()
             Next

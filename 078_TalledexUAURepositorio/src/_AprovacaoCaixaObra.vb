@@ -380,14 +380,15 @@ Public MustInherit Class _AprovacaoCaixaObra
 	''' <summary>
 	''' The cursor is positioned by rewinding and stepping forward, so the cost grows with Index.
 	''' Index is zero based: 2 gives two MoveNext calls and the third row. An Index at or past
-	''' RowCount steps RowCount times from the first row, which leaves the cursor past the last row.
+	''' RowCount steps RowCount - 1 times from the first row, which leaves the cursor on the last
+	''' row.
 	''' Zero or a negative value leaves it on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim cont As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For cont = 0 To Me.RowCount - 1
+			For cont = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

@@ -1284,7 +1284,7 @@ Public MustInherit Class _AprovacaoContrato
 			
 			Me.Rewind()
 
-			For i As Int32 = 0 To Me.RowCount - 1
+			For i As Int32 = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			

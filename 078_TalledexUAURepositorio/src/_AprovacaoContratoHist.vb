@@ -1432,12 +1432,12 @@ cmd.Parameters.Append(_AprovacaoContratoHist.Parameters.NumAp_ApContHist)
 
   Public Sub Item(ByVal Index as Integer)
 
-    ' Any Index at or past RowCount moves RowCount times from the first row, which leaves the
-    ' cursor past the last row. For example, RowCount 3 with Index 5 gives a rewind and then
-    ' three MoveNext calls.
+    ' Any Index at or past RowCount moves RowCount - 1 times from the first row, which leaves
+    ' the cursor on the last row. For example, RowCount 3 with Index 5 gives a rewind and
+    ' then two MoveNext calls.
     If Index >= Me.RowCount Then
           Me.Rewind()
-          For i as Integer = 0 To Me.RowCount - 1
+          For i as Integer = 0 To Me.RowCount - 2
             Me.MoveNext()
           Next
     ElseIf Index <= 0 Then

@@ -983,10 +983,10 @@ Public MustInherit Class _AprovacaoDocTexto
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
 
-			' An index at or beyond RowCount moves past the last row instead of raising an error.
+			' An index at or beyond RowCount moves to the last row instead of raising an error.
 			If (Index >= MyBase.RowCount) Then
                 MyBase.Rewind()
-                For cnt As Integer = 0 To MyBase.RowCount - 1
+                For cnt As Integer = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
                 Return

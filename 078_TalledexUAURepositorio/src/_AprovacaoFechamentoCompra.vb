@@ -765,15 +765,15 @@ Public MustInherit Class _AprovacaoFechamentoCompra
 
     ''' <summary>
     ''' Positions the cursor on the row with the given zero-based index. Negative or zero values go
-    ''' to the first row. Values at or beyond RowCount move past the last row to the end.
+    ''' to the first row. Values at or beyond RowCount move to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            ' Moving RowCount times from the first row lands one past the last row. Example: with
-            ' 5 rows and Index 7, five MoveNext calls leave the cursor at EOF.
-            For i As Integer = 0 To MyBase.RowCount - 1
+            ' Moving RowCount - 1 times from the first row lands on the last row. Example: with 5
+            ' rows and Index 7, four MoveNext calls leave the cursor on the last row.
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -661,12 +661,12 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount moves RowCount times from the first row, one step
-        ' beyond the last row. A negative index acts like 0. For example, Index 2 rewinds and
-        ' moves twice, landing on the third row.
+        ' An index at or past RowCount moves RowCount - 1 times from the first row, to the
+        ' last row. A negative index acts like 0. For example, Index 2 rewinds and moves
+        ' twice, landing on the third row.
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

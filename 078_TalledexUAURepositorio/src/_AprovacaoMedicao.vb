@@ -726,12 +726,13 @@ Public MustInherit Class _AprovacaoMedicao
   ''' <summary>
   ''' Positions the cursor by counting MoveNext calls from Rewind. Index 2 means two moves, the
   ''' third row. Index 0 or a negative index stays on the first row. An Index of RowCount or more
-  ''' makes RowCount moves. For example, 3 rows and Index 7 gives 3 moves, the same as Index 3.
+  ''' makes RowCount - 1 moves. For example, 3 rows and Index 7 gives 2 moves, the same as Index
+  ''' 3.
   ''' </summary>
   Public Sub Item(Index As Integer)
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For i As Integer = 0 To Me.RowCount - 1
+      For i As Integer = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
     Else

@@ -716,14 +716,14 @@ Public MustInherit Class _AprovacaoPedMat
 	
 	''' <summary>
 	''' This positions the cursor on a zero-based row, counting from the first row each time. An
-	''' Index at or beyond RowCount moves past the last row, and an Index of zero or less stays on
+	''' Index at or beyond RowCount moves to the last row, and an Index of zero or less stays on
 	''' the first row. For example, with five rows, Item(2) moves twice and lands on the third row,
-	''' and Item(9) moves five times and ends past the last row.
+	''' and Item(9) moves four times and ends on the last row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For count As Integer = 0 To MyBase.RowCount - 1 
+			For count As Integer = 0 To MyBase.RowCount - 2 
 				MyBase.MoveNext
 			Next
 			Return

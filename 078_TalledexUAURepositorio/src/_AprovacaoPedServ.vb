@@ -1470,13 +1470,13 @@ Public MustInherit Class _AprovacaoPedServ
         ''' <summary>
         ''' Moves the cursor to the zero-based row Index, always starting again from the first row.
         ''' Index 0 or below stays on the first row. Index equal to RowCount or above performs
-        ''' RowCount moves and ends past the last row. For example, with 5 rows, Item(2) is the
-        ''' third row and Item(7) ends at EOF.
+        ''' RowCount - 1 moves and ends on the last row. For example, with 5 rows, Item(2) is the
+        ''' third row and Item(7) ends on the last row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
             If Index >= MyBase.RowCount Then
                 MyBase.Rewind()
-                For i As Integer = 0 To MyBase.RowCount - 1
+                For i As Integer = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
                 Return

@@ -80,7 +80,7 @@ Partial Public Class _AprovacaoPlanejamento
     End Function
     ''' <summary>
     ''' Moves the cursor to a zero-based row. Index 2 rewinds and steps twice, landing on the third
-    ''' row. Index 0 or below stays on the first row. Index at or above RowCount steps past the last
+    ''' row. Index 0 or below stays on the first row. Index at or above RowCount steps to the last
     ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -89,7 +89,7 @@ Partial Public Class _AprovacaoPlanejamento
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I = 0 To MyBase.RowCount - 1
+            For I = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

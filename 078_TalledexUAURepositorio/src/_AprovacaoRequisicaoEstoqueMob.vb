@@ -396,13 +396,13 @@ Partial Public MustInherit Class _AprovacaoRequisicaoEstoqueMob
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
 	''' grows with Index. For example, Index 2 gives Rewind plus two MoveNext calls, landing on the
 	''' third row. Zero or a negative value stops at the first row. An Index of RowCount or more
-	''' steps once past the last row.
+	''' steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

@@ -1406,13 +1406,13 @@ End Class
 	Public Sub Item(ByVal Index As Integer)
 
 		' Index is zero-based against the current rows. An index at or past RowCount moves
-		' past the last row, leaving the view at EOF. With RowCount 5 and Index 7, there are
-		' five MoveNext calls and the view ends at EOF.
+		' to the last row. With RowCount 5 and Index 7, there are four MoveNext calls and
+		' the view ends on the last row.
 		If Index >= RowCount Then
 			
 			Rewind()
 			
-			For i as Integer = 0 To RowCount - 1
+			For i as Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 			

@@ -698,13 +698,13 @@ End Function
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With
     ''' RowCount = 5: Index 2 makes two MoveNext calls and lands on the third row. Index 0 or -3
-    ''' stays on the first row. Index 5 or more makes five calls, one per row, which steps past the
-    ''' last row. With no rows, every Index only rewinds.
+    ''' stays on the first row. Index 5 or more makes four calls, one per row after the first,
+    ''' which steps to the last row. With no rows, every Index only rewinds.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

@@ -1251,15 +1251,14 @@ Private _aggregateClause As AggregateClause = Nothing
 
        ''' <summary>
        ''' Moves the cursor to a zero-based row. Index 3 rewinds and then moves three times, which
-       ''' lands on the fourth row. An Index at or above RowCount moves past the last row to EOF,
-       ''' and 0 or a negative value stays on the first row.
+       ''' lands on the fourth row. An Index at or above RowCount moves to the last row, and 0 or
+       ''' a negative value stays on the first row.
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)
-           ' Walking RowCount steps from the first row leaves the cursor at EOF, not on the last
-           ' row.
+           ' Walking RowCount - 1 steps from the first row leaves the cursor on the last row.
            If Index >= MyBase.RowCount then
                MyBase.Rewind()
-               For i As Integer = 0 To MyBase.RowCount - 1
+               For i As Integer = 0 To MyBase.RowCount - 2
                    MyBase.MoveNext()
                Next
            ElseIf Index <= 0 then

@@ -755,14 +755,14 @@ Public MustInherit Class _ApuracaoCPRB
     ''' <summary>
     ''' Positions the cursor on zero-based row Index by rewinding and stepping forward one row at a
     ''' time, so the cost grows with Index. Index &lt;= 0 stays on the first row. Index &gt;=
-    ''' RowCount steps RowCount times from the first row. Example: with RowCount 5, Index 3 rewinds
-    ''' and then calls MoveNext three times to land on the fourth row. Index 7 calls MoveNext five
-    ''' times.
+    ''' RowCount steps RowCount - 1 times from the first row. Example: with RowCount 5, Index 3
+    ''' rewinds and then calls MoveNext three times to land on the fourth row. Index 7 calls
+    ''' MoveNext four times.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next i
         ElseIf Index <= 0 Then

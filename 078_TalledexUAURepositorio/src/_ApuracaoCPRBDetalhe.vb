@@ -2201,11 +2201,11 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or beyond RowCount makes RowCount moves from the first row, ending one
-        ' step past the last row. With RowCount 3 and Index 7, that is three moves.
+        ' An index at or beyond RowCount makes RowCount - 1 moves from the first row, ending
+        ' on the last row. With RowCount 3 and Index 7, that is two moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -1108,14 +1108,14 @@ Protected Overrides Function GetIdentityField() As String
 End Function
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index. Index 2 means Rewind plus two MoveNext calls,
-''' landing on the third row. An index at or past RowCount moves one step beyond the last row.
+''' landing on the third row. An index at or past RowCount moves to the last row.
 ''' Zero or a negative index leaves the cursor on the first row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
     If Index >= MyBase.RowCount Then
         MyBase.Rewind()
 
-        For i As Integer = 0 To MyBase.RowCount - 1
+        For i As Integer = 0 To MyBase.RowCount - 2
             MyBase.MoveNext()
         Next
 

@@ -536,15 +536,15 @@ Partial Public MustInherit Class _ApuracaoDifAliqICMS
 
     ''' <summary>
     ''' Positions the cursor by zero-based index, counting from the first row. An Index at or
-    ''' beyond RowCount walks RowCount steps and leaves the cursor past the last row. Zero or a
-    ''' negative value stays on the first row, and on an empty set only Rewind runs. With 5
-    ''' rows, Index 2 lands on the third row and Index 9 ends past the fifth.
+    ''' beyond RowCount walks RowCount - 1 steps and leaves the cursor on the last row. Zero or
+    ''' a negative value stays on the first row, and on an empty set only Rewind runs. With 5
+    ''' rows, Index 2 lands on the third row and Index 9 ends on the fifth.
     ''' </summary>
     Sub Item(Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

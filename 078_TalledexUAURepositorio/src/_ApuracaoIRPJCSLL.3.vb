@@ -159,11 +159,11 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
     ''' 3 times, landing on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps RowCount times from the first row and ends past
-        ' the last row (EOF).
+        ' An index at or past RowCount steps RowCount - 1 times from the first row and ends
+        ' on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -423,15 +423,15 @@ Public MustInherit Class _ApuracaoIRPJCSLLControleFinanceiro
     ''' Index moves. For example, Index 3 means Rewind followed by three MoveNext calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount steps forward RowCount times from the start. This
-        ' takes the cursor past the last row rather than raising an error.
+        ' An Index at or beyond RowCount steps forward RowCount - 1 times from the start.
+        ' This takes the cursor to the last row rather than raising an error.
         If (Index >= MyBase.RowCount) Then
 
             Dim Qtde As Integer
 
             MyBase.Rewind()
 
-            For Qtde = 0 To (MyBase.RowCount - 1)
+            For Qtde = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
 

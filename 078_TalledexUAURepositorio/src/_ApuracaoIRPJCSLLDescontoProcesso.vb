@@ -351,13 +351,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLDescontoProcesso
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or past RowCount rewinds and moves RowCount times, ending one step past the
-        ' last row; RowCount 5 and Index 7 makes 5 moves. A zero or negative Index stays on the
-        ' first row. Otherwise Index moves from the start reach the row with that zero-based
-        ' index, so the cost grows with Index.
+        ' An Index at or past RowCount rewinds and moves RowCount - 1 times, ending on the last
+        ' row; RowCount 5 and Index 7 makes 4 moves. A zero or negative Index stays on the first
+        ' row. Otherwise Index moves from the start reach the row with that zero-based index, so
+        ' the cost grows with Index.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

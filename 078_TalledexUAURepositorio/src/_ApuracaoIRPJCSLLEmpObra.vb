@@ -986,13 +986,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLEmpObra
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or past RowCount steps RowCount times from the first row, which leaves
-        ' the cursor one step past the last row and raises no error. With RowCount 5 and Index
-        ' 7, MoveNext runs five times.
+        ' An Index at or past RowCount steps RowCount - 1 times from the first row, which
+        ' leaves the cursor on the last row and raises no error. With RowCount 5 and Index 7,
+        ' MoveNext runs four times.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
 
                 MyBase.MoveNext()
 

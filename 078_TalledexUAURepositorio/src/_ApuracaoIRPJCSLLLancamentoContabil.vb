@@ -1458,12 +1458,12 @@ Public MustInherit Class _ApuracaoIRPJCSLLLancamentoContabil
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount moves past the last row, leaving the view at EOF,
-		' instead of raising an error.
+		' An index at or past RowCount moves to the last row, instead of raising an
+		' error.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim I As Integer
-			For I = 0 To Me.RowCount - 1
+			For I = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

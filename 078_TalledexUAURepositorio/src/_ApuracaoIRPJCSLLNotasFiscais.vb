@@ -982,13 +982,13 @@ dim parameterNum_aicnf as Parameter = New ParameterClass
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
     ''' cost grows with Index. With RowCount 5, Item(2) makes two MoveNext calls and lands on
-    ''' the third row. Item(9) makes five and leaves the cursor at EOF. Zero or a negative Index
-    ''' gives the first row.
+    ''' the third row. Item(9) makes four and leaves the cursor on the last row. Zero or a
+    ''' negative Index gives the first row.
     ''' </summary>
     Public Sub Item(ByVal Index as integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To (Me.RowCount - 1)
+            For i As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
         Else

@@ -100,15 +100,14 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
 	
 	''' <summary>
 	''' Moves the cursor to a zero-based position by rewinding and stepping forward. An Index of
-	''' RowCount or more steps past the last row, leaving the view at EOF. An Index of zero or
-	''' less stops on the first row. For example, Index 3 rewinds and makes three MoveNext
-	''' calls, landing on the fourth row.
+	''' RowCount or more steps to the last row. An Index of zero or less stops on the first row.
+	''' For example, Index 3 rewinds and makes three MoveNext calls, landing on the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If (Index >= RowCount) Then
 			Rewind()
 			Dim i As Integer
-			For i = 0 To (RowCount - 1)
+			For i = 0 To (RowCount - 2)
 				MoveNext()
 			Next
 		Else

@@ -771,7 +771,7 @@ End Function
 ''' <summary>
 ''' Moves the cursor to zero-based row Index by rewinding and stepping forward. Index 3 takes
 ''' three MoveNext calls and lands on the fourth row. Index 0 or any negative value lands on the
-''' first row. Index &gt;= RowCount steps RowCount times and leaves the cursor past the last
+''' first row. Index &gt;= RowCount steps RowCount - 1 times and leaves the cursor on the last
 ''' row.
 ''' </summary>
 Public Sub Item(Index As Integer)
@@ -782,7 +782,7 @@ Public Sub Item(Index As Integer)
 
 		Me.Rewind()
 
-		For n = 0 To Me.RowCount - 1
+		For n = 0 To Me.RowCount - 2
 
 			Me.MoveNext()
 

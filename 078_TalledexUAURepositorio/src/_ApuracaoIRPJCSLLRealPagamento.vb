@@ -666,14 +666,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealPagamento
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index 3
     ''' rewinds and calls MoveNext three times, landing on the fourth row. Index 0 or a negative
-    ''' value stays on the first row. An Index equal to or above RowCount steps past the last row
-    ''' onto EOF.
+    ''' value stays on the first row. An Index equal to or above RowCount steps to the last row.
     ''' </summary>
     Public Shadows Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If (Index >= Me.RowCount) Then
             MyBase.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -478,15 +478,15 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealValor
 		''' <summary>
 		''' Positions the cursor on the zero-based row Index by calling Rewind and then stepping
 		''' forward. Index 0 or below stays where Rewind leaves it; Index at or past RowCount steps
-		''' RowCount times and ends past the last row. Example: with 5 rows, Index 2 makes two
-		''' MoveNext calls and lands on the third row, while Index 9 makes five and ends after the
+		''' RowCount - 1 times and ends on the last row. Example: with 5 rows, Index 2 makes two
+		''' MoveNext calls and lands on the third row, while Index 9 makes four and ends on the
 		''' fifth.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			Dim i As Integer
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			Elseif Index <= 0 then

@@ -442,13 +442,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLTransfBco
     ''' Moves the cursor by rewinding and then stepping forward, so Index is zero-based and the cost
     ''' grows with Index. For example, Index 2 rewinds and then steps twice, landing on the third
     ''' row. An Index of 0 or less stays on the first row. An Index at or past RowCount steps
-    ''' RowCount times from the first row.
+    ''' RowCount - 1 times from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2760,8 +2760,8 @@ Public MustInherit Class _ApuracaoIRPJCSLLValor
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so reaching row n
     ''' costs n moves. Index 0 or a negative Index lands on the first row. With RowCount 5, Item(3)
-    ''' makes three moves and stops on the fourth row. Item(7) makes five moves and leaves the
-    ''' cursor after the last row.
+    ''' makes three moves and stops on the fourth row. Item(7) makes four moves and leaves the
+    ''' cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index < MyBase.RowCount Then
@@ -2776,7 +2776,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLValor
         Else
             ' An index at or past RowCount steps over every row instead of raising an error.
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         End If

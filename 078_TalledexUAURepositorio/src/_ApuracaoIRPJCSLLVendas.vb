@@ -429,14 +429,14 @@ Public MustInherit Class _ApuracaoIRPJCSLLVendas
 	''' <summary>
 	''' Lands on zero-based row Index by rewinding and stepping forward one row at a time, so the
 	''' cost grows with Index. Index at or below 0 stays on the first row. Index at or above
-	''' RowCount steps RowCount times. For example, with RowCount 5, Index 3 makes three moves and
-	''' lands on the fourth row.
+	''' RowCount steps RowCount - 1 times. For example, with RowCount 5, Index 3 makes three moves
+	''' and lands on the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

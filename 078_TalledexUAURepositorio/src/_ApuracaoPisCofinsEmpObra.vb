@@ -535,14 +535,14 @@ Public MustInherit Class _ApuracaoPisCofinsEmpObra
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so each call costs up to RowCount moves.
     ''' Index 2 means rewind, then two MoveNext calls, which lands on the third row. Index 0 or a
-    ''' negative value leaves the cursor on the first row. Index at or above RowCount steps RowCount
-    ''' times, one step past the last zero-based index.
+    ''' negative value leaves the cursor on the first row. Index at or above RowCount steps
+    ''' RowCount - 1 times, to the last zero-based index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim idx As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For idx = 0 To Me.RowCount - 1
+            For idx = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

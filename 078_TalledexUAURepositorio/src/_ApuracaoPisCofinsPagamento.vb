@@ -839,11 +839,11 @@ Public MustInherit Class _ApuracaoPisCofinsPagamento
 	Public Overloads Sub Item(ByVal Index As Integer)
 
 		' An index at or past the end does not raise. With RowCount 3 and Index 5, the cursor
-		' steps forward three times from the first row, ending beyond the last row. When
-		' RowCount is 0, this branch only rewinds.
+		' steps forward twice from the first row, ending on the last row. When RowCount is 0,
+		' this branch only rewinds.
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Int32 = 0 To Me.RowCount - 1
+			For i As Int32 = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -1983,12 +1983,12 @@ End Class
 	''' moves, however near the target row was.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' Any index at or past RowCount moves past the last row. Example: with 3 rows and Index 5,
-		' the cursor rewinds and makes 3 moves, ending at EOF.
+		' Any index at or past RowCount moves to the last row. Example: with 3 rows and Index 5,
+		' the cursor rewinds and makes 2 moves, ending on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 			Dim i As Integer
-			For i = 0 To MyBase.RowCount -1
+			For i = 0 To MyBase.RowCount -2
 				MyBase.moveNext()
 			Next 
 		Else

@@ -438,13 +438,13 @@ Public Overridable Property s_Tamanho_abp() As String
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For
 	''' example, Index 3 rewinds and calls MoveNext three times, landing on the fourth row. Zero
-	''' or negative values stay on the first row. Index at or beyond RowCount steps RowCount
-	''' times, moving past the last row.
+	''' or negative values stay on the first row. Index at or beyond RowCount steps RowCount - 1
+	''' times, moving to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 			Return

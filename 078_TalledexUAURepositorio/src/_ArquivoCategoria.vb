@@ -489,14 +489,14 @@ Public MustInherit Class _ArquivoCategoria
 
     ''' <summary>
     ''' The cursor always rewinds and then steps forward, so the cost grows with Index. An index
-    ''' past the end leaves the cursor at EOF, and zero or a negative index lands on the first
-    ''' row. With RowCount 3, Item(2) makes two MoveNext calls and ends on the third row, while
-    ''' Item(5) makes three and ends at EOF.
+    ''' past the end leaves the cursor on the last row, and zero or a negative index lands on
+    ''' the first row. With RowCount 3, Item(2) makes two MoveNext calls and ends on the third
+    ''' row, while Item(5) makes two and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -345,13 +345,13 @@ Public MustInherit Class _ArquivoCategoriaGrupos
 	''' <summary>
 	''' Moves the cursor to a zero-based row. Index 0 or below stays on the first row. Index 2
 	''' rewinds and then calls MoveNext twice, landing on the third row. Index RowCount or above
-	''' steps past the last row.
+	''' steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For x As Int32 = 0 To Me.RowCount - 1
+			For x As Int32 = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -1557,15 +1557,15 @@ Public MustInherit Class _ArquivoDDA
     ''' <summary>
     ''' This positions the cursor by rewinding and then stepping forward, so the cost grows with
     ''' Index. Index &lt;= 0 leaves the cursor on the first row. Index &gt;= RowCount steps
-    ''' RowCount times, which moves one past the last row. With RowCount = 3, Index = 2 gives
-    ''' two MoveNext calls and lands on the third row. Index = 5 gives three MoveNext calls and
-    ''' lands past the end.
+    ''' RowCount - 1 times, which moves to the last row. With RowCount = 3, Index = 2 gives two
+    ''' MoveNext calls and lands on the third row. Index = 5 gives two MoveNext calls and lands
+    ''' on the last row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -224,7 +224,7 @@ Public MustInherit Class _ArquivoVinculadoConfig
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index 0 or
     ''' below stays on the first row. Index 3 takes three MoveNext calls and lands on the fourth
-    ''' row. Index at or above RowCount takes RowCount steps, one past the last row.
+    ''' row. Index at or above RowCount takes RowCount - 1 steps, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim intCounter As Integer
@@ -232,7 +232,7 @@ Public MustInherit Class _ArquivoVinculadoConfig
         If (Index >= Me.RowCount) Then
             Me.Rewind()
 
-            For intCounter = 0 To Me.RowCount - 1
+            For intCounter = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -1646,12 +1646,12 @@ Public MustInherit Class _ArquivosRetProcessados
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)
 
-            ' An index at or beyond RowCount steps forward RowCount times from the rewound
-            ' position, which goes past the last row. With RowCount 5, an index of 7 makes five
+            ' An index at or beyond RowCount steps forward RowCount - 1 times from the rewound
+            ' position, which goes to the last row. With RowCount 5, an index of 7 makes four
             ' MoveNext calls, while an index of 2 makes two calls and lands on the third row.
             If Index >= Me.RowCount Then
                 Me.Rewind()
-                For i As Integer = 0 To Me.RowCount - 1
+                For i As Integer = 0 To Me.RowCount - 2
                     Me.MoveNext()
                 Next
             ElseIf Index <= 0 Then

@@ -1783,12 +1783,12 @@ Public MustInherit Class _Aso
         Dim i As Integer
 
         ' Positions the cursor by stepping from the first row. An index of zero or less stays
-        ' on the first row. An index at or beyond RowCount steps RowCount times, which leaves
-        ' the cursor after the last row. Any other index steps Index times: for Index 2 the
-        ' cursor rests on the third row.
+        ' on the first row. An index at or beyond RowCount steps RowCount - 1 times, which
+        ' leaves the cursor on the last row. Any other index steps Index times: for Index 2
+        ' the cursor rests on the third row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

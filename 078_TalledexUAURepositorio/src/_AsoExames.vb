@@ -1760,12 +1760,12 @@ Public MustInherit Class _AsoExames
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount moves one step per row from the start, which leaves the
-        ' cursor at EOF rather than on the last row. For example, with 3 rows, an index of 5
-        ' rewinds and then moves 3 times.
+        ' An index at or past RowCount moves one step per row after the first, which leaves
+        ' the cursor on the last row. For example, with 3 rows, an index of 5 rewinds and then
+        ' moves 2 times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1 Step 1
+            For i As Integer = 0 To Me.RowCount - 2 Step 1
                 Me.MoveNext()
             Next
             Return

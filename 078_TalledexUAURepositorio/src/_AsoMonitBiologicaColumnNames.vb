@@ -698,12 +698,12 @@ End Function
    ''' </summary>
    Public Sub Item(ByVal Index as integer)
        Dim i as integer
-       ' An index at or past the end steps RowCount times from the first row, which leaves the
-       ' cursor past the last row. For example, RowCount 3 and Index 5 give three MoveNext calls
-       ' and end at EOF.
+       ' An index at or past the end steps RowCount - 1 times from the first row, which leaves
+       ' the cursor on the last row. For example, RowCount 3 and Index 5 give two MoveNext calls
+       ' and end on the last row.
        If Index >= Me.RowCount Then
            Me.Rewind()
-           For i = 0 To (Me.RowCount - 1)
+           For i = 0 To (Me.RowCount - 2)
                Me.MoveNext()
            Next
        Else If Index <= 0 Then

@@ -656,17 +656,17 @@ Private _aggregateClause As AggregateClause = Nothing
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. For example, Index 3 with 5 rows
 	''' gives three MoveNext calls, ending on the fourth row. Index 0 or less stays on the first
-	''' row. Index 5 or more with 5 rows steps five times and ends past the last row.
+	''' row. Index 5 or more with 5 rows steps four times and ends on the last row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 
 		Dim i as Integer
 
-		' RowCount MoveNext calls from the first row move one step beyond the last row.
+		' RowCount - 1 MoveNext calls from the first row move to the last row.
 		If Index >= MyBase.RowCount Then
 	
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			

@@ -1348,12 +1348,12 @@ End Sub
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' When Index is past the end, the cursor is moved RowCount times from the first row, which
-		' leaves it beyond the last row. For example, with RowCount 3 and Index 5 there are three
+		' When Index is past the end, the cursor is moved RowCount - 1 times from the first row,
+		' which leaves it on the last row. For example, with RowCount 3 and Index 5 there are two
 		' MoveNext calls.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount-1
+			For i = 0 To MyBase.RowCount-2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -1132,12 +1132,11 @@ Public class Parameters
 ''' </summary>
 Public Sub Item(ByVal Index as Integer)
 
-    ' When Index is at or beyond RowCount, the cursor moves RowCount times from the start. That is
-    ' one more move than reaching the last row needs, so with 5 rows and Index 7 it ends past the
-    ' last row.
+    ' When Index is at or beyond RowCount, the cursor moves RowCount - 1 times from the start.
+    ' With 5 rows and Index 7 it ends on the last row.
     If (Index >= Me.RowCount) Then
 		Me.Rewind()
-        For i As Integer = 0 To Me.RowCount - 1
+        For i As Integer = 0 To Me.RowCount - 2
             Me.MoveNext()
         Next
 		Exit Sub

@@ -1022,15 +1022,15 @@ Public MustInherit Class _AtividadeEconomica
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index by rewinding and stepping forward.
 	''' Index 2 takes two MoveNext calls and lands on the third row. Zero or a negative index
-	''' lands on the first row. An index of RowCount or more steps RowCount times and leaves the
-	''' cursor past the last row; with RowCount 3 and Index 5, it makes three steps.
+	''' lands on the first row. An index of RowCount or more steps RowCount - 1 times and leaves
+	''' the cursor on the last row; with RowCount 3 and Index 5, it makes two steps.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -812,11 +812,11 @@ Public MustInherit Class _AtividadeReceitaBruta
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-                ' An Index of RowCount or more steps RowCount times, which leaves the cursor past
-                ' the last row (EOF) rather than on it.
+                ' An Index of RowCount or more steps RowCount - 1 times, which leaves the cursor
+                ' on the last row.
                 If Index >= Me.RowCount Then
                     Me.Rewind()
-                    For value As Integer = 0 To Me.RowCount - 1
+                    For value As Integer = 0 To Me.RowCount - 2
                         Me.MoveNext()
                     Next value
                 ElseIf Index <= 0 Then

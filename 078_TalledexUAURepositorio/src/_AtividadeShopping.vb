@@ -1289,13 +1289,13 @@ cmd.Parameters.Append(parameters.usrcad_atvs)
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For
     ''' example, Index 3 rewinds and calls MoveNext three times, landing on the fourth row.
     ''' Index zero or negative leaves the cursor on the first row. Index equal to or above
-    ''' RowCount steps RowCount times, which carries the cursor past the last row.
+    ''' RowCount steps RowCount - 1 times, which carries the cursor to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If ( Index >= Me.RowCount)	
             Me.Rewind()
             Dim I As Integer
-            For I = 0 To Me.RowCount - 1
+            For I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next I
         Else 

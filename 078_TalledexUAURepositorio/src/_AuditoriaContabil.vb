@@ -828,7 +828,7 @@ Public MustInherit Class _AuditoriaContabil
 		Dim cont As Integer
 		If [Index] >= RowCount Then
 			Rewind()
-			For cont = 0 To RowCount - 1
+			For cont = 0 To RowCount - 2
 				MoveNext()
 			Next cont
 		ElseIf [Index] <= 0 Then

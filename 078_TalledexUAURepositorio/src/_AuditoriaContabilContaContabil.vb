@@ -831,12 +831,12 @@ Public MustInherit Class _AuditoriaContabilContaContabil
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. For example, Index 3 makes three
 	''' MoveNext calls and lands on the fourth row. Zero or a negative index stays on the first row.
-	''' Any index at or past RowCount steps RowCount times and ends after the last row.
+	''' Any index at or past RowCount steps RowCount - 1 times and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 			If (Index >= Me.RowCount ) Then
 			MyBase.Rewind()
-			For intCount As Integer = 0 To Me.RowCount - 1
+			For intCount As Integer = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next intCount
 			ElseIf (Index <= 0) Then

@@ -670,16 +670,16 @@ Public MustInherit Class _AuditoriaContabilContasAPagar
 		Dim i As Int32
 
 		' Index is clamped to the rows that exist. Index >= RowCount rewinds and calls
-		' MoveNext RowCount times, leaving the cursor one step past the last row. Index <= 0
-		' leaves the cursor on the first row. Otherwise the cursor lands on the zero-based row
-		' Index. With RowCount = 5, Index 2 makes two moves and lands on the third row, while
-		' Index 9 makes five moves and ends past the last row. Every call rewinds and walks
-		' forward, so the cost grows with Index.
+		' MoveNext RowCount - 1 times, leaving the cursor on the last row. Index <= 0 leaves
+		' the cursor on the first row. Otherwise the cursor lands on the zero-based row Index.
+		' With RowCount = 5, Index 2 makes two moves and lands on the third row, while Index 9
+		' makes four moves and ends on the last row. Every call rewinds and walks forward, so
+		' the cost grows with Index.
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

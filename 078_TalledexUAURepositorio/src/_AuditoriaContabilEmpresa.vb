@@ -710,11 +710,11 @@ Public MustInherit Class _AuditoriaContabilEmpresa
 	End Function
 	
 	Public Overloads Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount moves through every row, leaving the cursor after the last
-		' one. An index of zero or below stops at the first row.
+		' An index at or past RowCount moves through every row, leaving the cursor on the last
+		' row. An index of zero or below stops at the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

@@ -408,13 +408,13 @@ Public MustInherit Class _AuditoriaContabilObra
     ''' <summary>
     ''' Positions the cursor by walking from the first row. For example, Index 2 rewinds and moves
     ''' twice, landing on the third row. Index &lt;= 0 stays on the first row. Index &gt;= RowCount
-    ''' moves past the last row to EOF.
+    ''' moves to the last row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
         ElseIf Index <= 0 Then

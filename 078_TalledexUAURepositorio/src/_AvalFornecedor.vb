@@ -2285,17 +2285,17 @@ Public MustInherit Class _AvalFornecedor
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so each call costs
     ''' Index moves. Example: with 5 rows, Item(3) makes three MoveNext calls and lands on the
-    ''' fourth row. Item(7) makes five and leaves the cursor past the last row. Item(0) or any
+    ''' fourth row. Item(7) makes four and leaves the cursor on the last row. Item(0) or any
     ''' negative value stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or beyond RowCount steps through every row and ends past the last one.
+        ' An index at or beyond RowCount steps through every row and ends on the last row.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

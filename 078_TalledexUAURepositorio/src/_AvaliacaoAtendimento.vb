@@ -275,8 +275,8 @@ Public MustInherit Class _AvaliacaoAtendimento
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 2 means Rewind and then
 	''' two MoveNext calls, landing on the third row. An index at or past RowCount steps
-	''' RowCount times, which ends past the last row. Zero or negative leaves the cursor on the
-	''' first row.
+	''' RowCount - 1 times, which ends on the last row. Zero or negative leaves the cursor on
+	''' the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
@@ -285,7 +285,7 @@ Public MustInherit Class _AvaliacaoAtendimento
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 			
-			For i = 0 To MyBase.RowCount - 1 Step 1
+			For i = 0 To MyBase.RowCount - 2 Step 1
 				MyBase.MoveNext()
 			Next i
 

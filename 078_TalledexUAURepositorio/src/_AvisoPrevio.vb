@@ -1528,9 +1528,9 @@ cmd.Parameters.Append(Parameters.MotDesligamento_AvPr)
 
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index at
-''' or past RowCount leaves the cursor past the last row (EOF), and zero or a negative Index
-''' leaves it on the first row. With RowCount 3, Item(2) makes two moves and lands on the
-''' third row, while Item(5) makes three moves and ends at EOF.
+''' or past RowCount leaves the cursor on the last row, and zero or a negative Index leaves
+''' it on the first row. With RowCount 3, Item(2) makes two moves and lands on the third
+''' row, while Item(5) makes two moves and ends on the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
@@ -1540,7 +1540,7 @@ Dim i As Integer
 If Index >= Me.RowCount Then
 
 Me.Rewind()
-For i = 0 To Me.RowCount - 1
+For i = 0 To Me.RowCount - 2
 	Me.MoveNext()
 Next
 

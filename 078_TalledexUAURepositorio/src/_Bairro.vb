@@ -1328,11 +1328,12 @@ End Class
         Dim i As Integer
 
         ' Index is zero-based: Index 3 rewinds and moves three times, landing on the fourth row.
-        ' An Index at or past RowCount moves RowCount times from the first row, one past the last.
+        ' An Index at or past RowCount moves RowCount - 1 times from the first row, to the last
+        ' row.
         ' Zero or a negative Index goes to the first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

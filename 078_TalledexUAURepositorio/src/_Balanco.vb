@@ -928,13 +928,13 @@ Public MustInherit Class _Balanco
 
     ''' <summary>
     ''' Moves the cursor by stepping from the first row. An index at or beyond RowCount steps
-    ''' RowCount times, which leaves the cursor past the last row. Zero or a negative index stays on
-    ''' the first row. Each call costs up to RowCount moves.
+    ''' RowCount - 1 times, which leaves the cursor on the last row. Zero or a negative index stays
+    ''' on the first row. Each call costs up to RowCount moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

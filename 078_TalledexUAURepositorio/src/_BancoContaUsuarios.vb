@@ -1026,13 +1026,12 @@ End Function
 	''' <summary>
 	''' Positions the cursor by stepping from the start. Index 0 or below stays on the first row,
 	''' and Index 2 takes two MoveNext calls to reach the third row. An Index at or beyond RowCount
-	''' takes RowCount steps, one more than the last row needs, so with RowCount 3 and Index 5 the
-	''' cursor ends past the last row.
+	''' takes RowCount - 1 steps, so with RowCount 3 and Index 5 the cursor ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -272,12 +272,12 @@ Public MustInherit Class _BancoHoraFechamento
 	
 	Public Sub Item(Index AS Integer)
 
-		' Any index at or past RowCount leaves the cursor past the last row. For example, RowCount
-		' 3 and Index 7 gives three MoveNext calls from the first row. With no rows, this branch
-		' also catches Index 0.
+		' Any index at or past RowCount leaves the cursor on the last row. For example, RowCount 3
+		' and Index 7 gives two MoveNext calls from the first row. With no rows, this branch also
+		' catches Index 0.
 		If (Index >= Me.RowCount) Then
 				Me.Rewind()
-				For i As Integer = 0 To (Me.RowCount - 1)
+				For i As Integer = 0 To (Me.RowCount - 2)
 					Me.MoveNext()
 				Next	
 				Return

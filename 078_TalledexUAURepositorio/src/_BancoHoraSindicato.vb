@@ -892,12 +892,12 @@ Public MustInherit Class _BancoHoraSindicato
         ' Every call rewinds and steps forward with MoveNext, so the cost grows with Index.
         ' Zero or a negative index stays on the first row. An index from 1 to RowCount - 1
         ' lands on that zero-based row; for example, Index 3 calls MoveNext three times and
-        ' lands on the fourth row. An index at or above RowCount calls MoveNext RowCount times
-        ' from the first row, which carries the cursor past the last row.
+        ' lands on the fourth row. An index at or above RowCount calls MoveNext RowCount - 1
+        ' times from the first row, which carries the cursor to the last row.
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

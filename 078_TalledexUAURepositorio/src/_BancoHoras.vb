@@ -656,14 +656,15 @@ Public MustInherit Class _BancoHoras
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward.
     ''' Index 0 or any negative value stays on the first row. Index 3 steps three times, landing
-    ''' on the fourth row. An Index at or past RowCount steps RowCount times, e.g. ten steps for
-    ''' ten rows. Every call starts again from the first row, so the cost grows with Index.
+    ''' on the fourth row. An Index at or past RowCount steps RowCount - 1 times, e.g. nine
+    ''' steps for ten rows. Every call starts again from the first row, so the cost grows with
+    ''' Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -396,13 +396,13 @@ Public MustInherit Class _BancoPagamentoEletronico
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward, so
     ''' the cost grows with Index. With RowCount 5, Item(2) rewinds and moves twice to reach the
     ''' third row. Item(0) or a negative index stays on the first row. Item(5) or more moves
-    ''' five times, one step past the last row.
+    ''' four times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1045,11 +1045,11 @@ Public MustInherit Class _Bancos
 	Public Sub Item(ByVal Index As Integer)
 		Dim count As Integer = 0
 
-		' An Index past the end rewinds and then makes RowCount moves from the first row. Any
-		' Index of RowCount or more lands in the same place.
+		' An Index past the end rewinds and then makes RowCount - 1 moves from the first row.
+		' Any Index of RowCount or more lands in the same place.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For count = 0 To MyBase.RowCount - 1
+			For count = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

@@ -1367,14 +1367,14 @@ Public MustInherit Class _BlocoEmpreend
 
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from Rewind, so the cost grows with Index.
-    ''' An Index of 0 or less goes to the start, and an Index at or past RowCount moves RowCount
-    ''' times. For example, with 5 rows Item(2) makes 2 moves and lands on the third row, while
-    ''' Item(9) makes 5 moves.
+    ''' An Index of 0 or less goes to the start, and an Index at or past RowCount moves
+    ''' RowCount - 1 times. For example, with 5 rows Item(2) makes 2 moves and lands on the third
+    ''' row, while Item(9) makes 4 moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

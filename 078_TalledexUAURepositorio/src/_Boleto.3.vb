@@ -413,11 +413,11 @@ Partial Public MustInherit Class _Boleto
     ''' and lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
-        ' An Index at or beyond RowCount takes RowCount steps, one more than reaching the last
-        ' row needs. For RowCount 5 and Index 9 that is five MoveNext calls.
+        ' An Index at or beyond RowCount takes RowCount - 1 steps. For RowCount 5 and Index 9
+        ' that is four MoveNext calls.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I As Integer = 0 To MyBase.RowCount - 1
+            For I As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -518,12 +518,12 @@ Partial Public MustInherit Class _BoletoConfirmado
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An out-of-range Index is not clamped to the last row. From Rewind it calls MoveNext
-		' RowCount times, one step more than Index = RowCount - 1 would. With RowCount 3 and Index
-		' 5, three moves are made, while Index 2 makes two.
+		' An out-of-range Index is clamped to the last row. From Rewind it calls MoveNext
+		' RowCount - 1 times, as many as Index = RowCount - 1 would. With RowCount 3 and Index 5,
+		' two moves are made, while Index 2 makes two.
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()
 			Next
 

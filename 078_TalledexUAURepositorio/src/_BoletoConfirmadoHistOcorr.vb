@@ -1697,14 +1697,14 @@ Public MustInherit Class _BoletoConfirmadoHistOcorr
 
 	''' <summary>
 	''' Positions the cursor by counting MoveNext calls from the first row. An Index at or beyond
-	''' RowCount moves RowCount times, past the last row. An Index of zero or less stops on the
+	''' RowCount moves RowCount - 1 times, to the last row. An Index of zero or less stops on the
 	''' first row. Any other Index moves that many rows; for example, Index 3 with 10 rows rewinds
 	''' and then calls MoveNext three times, landing on the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount -1
+			For i As Integer = 0 To Me.RowCount -2
 				Me.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

@@ -129,11 +129,11 @@ Public MustInherit Class _BoletoConfirmadoHistOcorrMotivo
     ''' then moves forward twice, onto the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount moves RowCount times from the first row, which leaves
-        ' the cursor past the last row.
+        ' An index at or past RowCount moves RowCount - 1 times from the first row, which
+        ' leaves the cursor on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
         ElseIf Index <= 0 Then

@@ -1212,16 +1212,15 @@ Public MustInherit Class _BoletoConfirmadoSplit
 
 	''' <summary>
 	''' Positions the current row by zero-based index. An index of 0 or below goes to the first row.
-	''' An index of RowCount or more moves past the last row, leaving the view at EOF. Any other
-	''' index N rewinds and moves N times, so Index 2 lands on the third row.
+	''' An index of RowCount or more moves to the last row. Any other index N rewinds and moves N
+	''' times, so Index 2 lands on the third row.
 	''' </summary>
 	Public Sub Item ( Index As Int32 )
 	
 		If Index >= Me.RowCount Then		
 			Me.Rewind()
-			' Moving RowCount times from the first row ends one step beyond the last row, not on
-			' it.
-			For i As Integer = 0 To Me.RowCount - 1
+			' Moving RowCount - 1 times from the first row ends on the last row.
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next		
 		Else

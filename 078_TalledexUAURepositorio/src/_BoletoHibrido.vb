@@ -1515,11 +1515,11 @@ Partial Public MustInherit Class _BoletoHibrido
     ''' times, landing on the fourth row. Index 0 or any negative value lands on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount moves RowCount times from the start, leaving the cursor
-        ' after the last row.
+        ' An index at or past RowCount moves RowCount - 1 times from the start, leaving the
+        ' cursor on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -835,13 +835,13 @@ Public MustInherit Class _BoletoMensagemDetalhe
 	''' <summary>
 	''' Positions the cursor by zero-based index. Index 2 rewinds and moves twice, landing on the
 	''' third row. Zero or a negative index gives the first row. An index of RowCount or more moves
-	''' past the last row, leaving the recordset at EOF.
+	''' to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 			If Index >= Me.RowCount Then
 				Me.Rewind()
 				
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 				Return

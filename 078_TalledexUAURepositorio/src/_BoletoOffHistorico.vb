@@ -701,8 +701,8 @@ Public MustInherit Class _BoletoOffHistorico
     ''' <summary>
     ''' Moves to a zero-based row by rewinding and stepping forward. Index 3 takes three
     ''' MoveNext calls and lands on the fourth row. Zero or any negative value gives the first
-    ''' row. Index &gt;= RowCount steps RowCount times, which leaves the cursor past the last
-    ''' row. Each call is O(Index).
+    ''' row. Index &gt;= RowCount steps RowCount - 1 times, which leaves the cursor on the
+    ''' last row. Each call is O(Index).
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -712,7 +712,7 @@ Public MustInherit Class _BoletoOffHistorico
 
             Me.Rewind()
 
-            For crt = 0 To MyBase.RowCount - 1 Step 1
+            For crt = 0 To MyBase.RowCount - 2 Step 1
 
                 Me.MoveNext()
 

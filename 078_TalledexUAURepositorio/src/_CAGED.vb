@@ -962,15 +962,15 @@ Public MustInherit Class _CAGED
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. For
     ''' example, Index 3 gives four rows in: Rewind, then three MoveNext calls. An Index at or
-    ''' past RowCount steps past the last row, leaving the cursor at EOF, and zero or a negative
-    ''' Index lands on the first row. Each call costs up to Index moves from the start.
+    ''' past RowCount steps to the last row, and zero or a negative Index lands on the first
+    ''' row. Each call costs up to Index moves from the start.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' With RowCount 5 and Index 7, five MoveNext calls run from the first row, ending one
-        ' past the last row.
+        ' With RowCount 5 and Index 7, four MoveNext calls run from the first row, ending on
+        ' the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -1027,16 +1027,16 @@ Public MustInherit Class _CAP
 #Region "SubSonic - Busca no Database"
         ''' <summary>
         ''' Moves the cursor to a zero-based row. Index 2 rewinds and then moves twice, landing on
-        ''' the third row. An index at or past RowCount moves past the last row, and zero or a
+        ''' the third row. An index at or past RowCount moves to the last row, and zero or a
         ''' negative index leaves the cursor on the first row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
             Dim i as Integer
 
-            ' Moving RowCount times from the start leaves the cursor after the last row.
+            ' Moving RowCount - 1 times from the start leaves the cursor on the last row.
             If (Index>= MyBase.RowCount ) then
                 MyBase.Rewind()
-                For i = 0 To MyBase.RowCount - 1
+                For i = 0 To MyBase.RowCount - 2
                       MyBase.MoveNext()
                 Next
                 Exit Sub

@@ -288,11 +288,11 @@ Partial Public MustInherit Class _CAT
 		Dim i As Integer
 		' Positions on a zero-based index by rewinding and stepping forward. Index 2 means two
 		' MoveNext calls, which lands on the third row. Any Index of RowCount or more steps
-		' RowCount times, one past the last row at RowCount - 1. Zero or negative stays on the
+		' RowCount - 1 times, to the last row at RowCount - 1. Zero or negative stays on the
 		' first row.
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

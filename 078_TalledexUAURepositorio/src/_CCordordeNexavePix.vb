@@ -567,13 +567,12 @@ End Function
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 0 or
 ''' below gives the first row. With RowCount 3, Index 2 takes two MoveNext calls and lands on
-''' the third row. Index 3 or more takes three calls and leaves the cursor one step past the
-''' last row.
+''' the third row. Index 3 or more takes two calls and leaves the cursor on the last row.
 ''' </summary>
 Public Sub Item(ByVal Index as Integer)
 	If Index >= Me.RowCount Then
 		Me.Rewind()
-		For index2 as integer = 0 To Me.RowCount-1 
+		For index2 as integer = 0 To Me.RowCount-2 
 			Me.MoveNext()
 		Next
 	Else If Index <= 0 Then

@@ -2957,14 +2957,14 @@ End Class
 ''' </summary>
 Sub Item( Index As Integer ) 
 
-	' An Index at or past RowCount moves RowCount times from the first row, which leaves the
-	' cursor after the last row. With an empty set, 0 >= 0 takes this branch and moves
+	' An Index at or past RowCount moves RowCount - 1 times from the first row, which leaves
+	' the cursor on the last row. With an empty set, 0 >= 0 takes this branch and moves
 	' nothing.
 	If Index >= Me.RowCount Then
 
 		Me.Rewind()
 
-		For i As Integer = 0 To Me.RowCount - 1
+		For i As Integer = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 

@@ -912,14 +912,14 @@ Public MustInherit Class _CCorrenteDeposito
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row, so the cost grows
     ''' with Index. Zero or any negative index lands on the first row. An index of RowCount or
-    ''' more moves past the last row. Example: with 3 rows, Index 2 gives Rewind plus 2 moves
-    ''' and ends on the third row, while Index 5 gives Rewind plus 3 moves.
+    ''' more moves to the last row. Example: with 3 rows, Index 2 gives Rewind plus 2 moves
+    ''' and ends on the third row, while Index 5 gives Rewind plus 2 moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

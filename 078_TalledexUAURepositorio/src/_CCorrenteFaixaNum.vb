@@ -1131,12 +1131,12 @@ Public MustInherit Class _CCorrenteFaixaNum
 
 	Public Sub Item(Index As Int32)
 
-		' An index at or past RowCount leaves the cursor after the last row, at EOF. For
-		' example, with 3 rows, Item(5) rewinds and then moves 3 times.
+		' An index at or past RowCount leaves the cursor on the last row. For example,
+		' with 3 rows, Item(5) rewinds and then moves 2 times.
 		If Index >= Me.RowCount Then
 			Dim i As Int32
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

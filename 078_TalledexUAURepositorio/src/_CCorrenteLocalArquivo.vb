@@ -818,12 +818,12 @@ Public MustInherit Class _CCorrenteLocalArquivo
 		
 		Public Sub Item(Index As Integer)
 		
-			' An index at or beyond RowCount calls MoveNext RowCount times, which leaves the
-			' cursor past the last row.
+			' An index at or beyond RowCount calls MoveNext RowCount - 1 times, which leaves
+			' the cursor on the last row.
 			If (Index >= Me.RowCount) Then
 				Me.Rewind()
 				Dim Counter As Integer
-				For Counter = 0 To Me.RowCount-1
+				For Counter = 0 To Me.RowCount-2
 					Me.MoveNext()
 				Next Counter
 			Else If (Index <= 0) Then

@@ -351,14 +351,14 @@ Public MustInherit Class _CFOP
     ''' <summary>
     ''' Index is zero-based and clamped. Index 3 moves three times from the first row, landing
     ''' on the fourth row. Index 0 or less stays on the first row. Index RowCount or more moves
-    ''' RowCount times, which leaves the cursor past the last row. With no rows, any index takes
-    ''' the first branch and makes no moves.
+    ''' RowCount - 1 times, which leaves the cursor on the last row. With no rows, any index
+    ''' takes the first branch and makes no moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -845,7 +845,7 @@ Public MustInherit Class _CInsOrca
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each
 	''' call costs Index moves. An Index of zero or below lands on the first row. An Index at or
-	''' beyond RowCount steps RowCount times and leaves the cursor past the last row.
+	''' beyond RowCount steps RowCount - 1 times and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -853,7 +853,7 @@ Public MustInherit Class _CInsOrca
 
 			Me.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 
 				Me.MoveNext()
 

@@ -2679,15 +2679,15 @@ Partial Public MustInherit Class _CInsOrcaGe
 #Region "Delete and Navegation"
     ''' <summary>
     ''' Positions the cursor by zero-based index, rewinding and then stepping forward. An index at
-    ''' or past RowCount lands on EOF, and an index of zero or less lands on the first row. With
-    ''' RowCount 3: Item(2) makes two moves and stops on the third row, Item(5) makes three moves
-    ''' and ends at EOF, and Item(-1) stays on the first row.
+    ''' or past RowCount lands on the last row, and an index of zero or less lands on the first
+    ''' row. With RowCount 3: Item(2) makes two moves and stops on the third row, Item(5) makes
+    ''' two moves and ends on the last row, and Item(-1) stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' Every call starts from Rewind, so the number of moves grows with Index.
         If Index >= Me.RowCount Then
             Me.Rewind
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

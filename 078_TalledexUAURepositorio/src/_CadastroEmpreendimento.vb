@@ -1984,18 +1984,18 @@ Public MustInherit Class _CadastroEmpreendimento
     ''' <summary>
     ''' Moves the current row by rewinding to the first row and stepping forward, so the cost
     ''' grows with Index. Index is zero-based: 2 rewinds and calls MoveNext twice, which lands
-    ''' on the third row. Any Index at or above RowCount takes RowCount steps and ends one step
-    ''' past the last row. Zero or a negative Index stays on the first row.
+    ''' on the third row. Any Index at or above RowCount takes RowCount - 1 steps and ends on
+    ''' the last row. Zero or a negative Index stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         Dim i As Integer
 
-        ' With RowCount 3 and Index 7, the loop below runs for i = 0 to 2, making three
+        ' With RowCount 3 and Index 7, the loop below runs for i = 0 to 1, making two
         ' MoveNext calls from the first row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1287,13 +1287,13 @@ End Class
     ''' <summary>
     ''' Moves to the zero-based row Index by rewinding and stepping forward, so cost grows with
     ''' Index. Index 2 lands on the third row. Index 0 or any negative value stays on the first row.
-    ''' Index &gt;= RowCount steps RowCount times and ends past the last row, at EOF.
+    ''' Index &gt;= RowCount steps RowCount - 1 times and ends on the last row.
     ''' </summary>
     Public Sub Item ( ByVal	Index As Integer )
 		
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             

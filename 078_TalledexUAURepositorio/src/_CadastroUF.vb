@@ -749,14 +749,14 @@ Public MustInherit Class _CadastroUF
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so each call costs up to RowCount
     ''' moves. An Index of 0 or less lands on the first row. An Index at or past RowCount steps
-    ''' past the last row. Otherwise Index 3 means Rewind plus three MoveNext calls, which
+    ''' to the last row. Otherwise Index 3 means Rewind plus three MoveNext calls, which
     ''' reaches the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

@@ -2100,15 +2100,15 @@ Public MustInherit Class _CaixaObra
 	''' <summary>
 	''' Positions the cursor by walking forward from the first row. Index is zero-based: Index 2 on
 	''' a set of 5 rewinds and moves twice, landing on the third row. Index &lt;= 0 stays on the
-	''' first row. Index &gt;= RowCount moves RowCount times, past the last row; e.g. RowCount 3 and
-	''' Index 7 leave the cursor after row 3. Cost grows linearly with Index.
+	''' first row. Index &gt;= RowCount moves RowCount - 1 times, to the last row; e.g. RowCount 3
+	''' and Index 7 leave the cursor on row 3. Cost grows linearly with Index.
 	''' </summary>
 	Public Sub Item (ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -762,14 +762,14 @@ Public MustInherit Class _CaixaProc
 
 	''' <summary>
 	''' Positions the view by counting MoveNext calls from the first row. An index of 0 or below
-	''' rewinds to the first row. An index of RowCount or more steps RowCount times, one past the
+	''' rewinds to the first row. An index of RowCount or more steps RowCount - 1 times, to the
 	''' last row. Index 3 on ten rows rewinds, then steps three times to the fourth row. With no
 	''' rows, any index makes no moves.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

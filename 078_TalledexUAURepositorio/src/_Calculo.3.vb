@@ -459,11 +459,11 @@ Partial Public MustInherit Class _Calculo
     Public Shadows Sub Item(ByVal Index As Integer)
         Dim intIndex As Integer
 
-        ' Any index at or past RowCount advances RowCount times from the start, the same as
-        ' stepping over every row once.
+        ' Any index at or past RowCount advances RowCount - 1 times from the start, the
+        ' same as stepping from the first row to the last.
         If Index >= RowCount Then
             Rewind()
-            For intIndex = 0 To RowCount - 1
+            For intIndex = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

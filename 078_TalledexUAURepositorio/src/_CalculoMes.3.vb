@@ -452,12 +452,12 @@ Inherits SqlClientEntity
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' When Index is at or past RowCount, the cursor moves RowCount times and ends after the
-        ' last row. For example, RowCount 5 and Index 9 make five calls. With no rows, the loop
-        ' does not run.
+        ' When Index is at or past RowCount, the cursor moves RowCount - 1 times and ends on
+        ' the last row. For example, RowCount 5 and Index 9 make four calls. With no rows, the
+        ' loop does not run.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -140,15 +140,15 @@ Public MustInherit Class _CalculoReajuste
     ''' <summary>
     ''' Positions the cursor by counting steps from the first row. Index 0 or less stays on the
     ''' first row. Example: Index 3 rewinds and then advances 3 times, landing on the fourth row. An
-    ''' index of RowCount or more advances RowCount times, one step beyond where the largest valid
-    ''' index stops.
+    ''' index of RowCount or more advances RowCount - 1 times, to where the largest valid index
+    ''' stops.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -577,11 +577,11 @@ Public Sub Item(Index As Integer)
 
 Dim n As Int32
 
-' An Index at or past RowCount moves past the last row. For example, with RowCount 5 and Index
-' 5, it makes five MoveNext calls from the first row.
+' An Index at or past RowCount moves to the last row. For example, with RowCount 5 and Index
+' 5, it makes four MoveNext calls from the first row.
 If Index >= Me.RowCount Then
     Me.Rewind()
-    For n = 0 To Me.RowCount - 1
+    For n = 0 To Me.RowCount - 2
         Me.MoveNext()
 
     Next

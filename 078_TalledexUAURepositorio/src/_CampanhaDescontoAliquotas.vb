@@ -586,15 +586,15 @@ Public MustInherit Class _CampanhaDescontoAliquotas
     
     ''' <summary>
     ''' Puts the cursor on the zero-based row Index by rewinding and stepping forward. An Index of 0
-    ''' or below lands on the first row. An Index equal to or above RowCount steps RowCount times
-    ''' and ends past the last row. With RowCount 5, Item(2) moves twice to the third row and
-    ''' Item(9) moves five times.
+    ''' or below lands on the first row. An Index equal to or above RowCount steps RowCount - 1
+    ''' times and ends on the last row. With RowCount 5, Item(2) moves twice to the third row and
+    ''' Item(9) moves four times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         
         If Index >= Me.RowCount Then 			
             Me.Rewind
-            For I As Integer = 0 to Me.RowCount-1				
+            For I As Integer = 0 to Me.RowCount-2				
                 Me.MoveNext    
             Next
             Return

@@ -759,12 +759,12 @@ Public MustInherit Class _CampanhaDescontoCategoriasDeProduto
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 2 gives two MoveNext calls
 	''' and lands on the third row. Zero or a negative index stays on the first row. An index at
-	''' or beyond RowCount steps RowCount times, which leaves the cursor past the last row.
+	''' or beyond RowCount steps RowCount - 1 times, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -636,8 +636,8 @@ Public MustInherit Class _CampanhaDescontoEmpresas
 
 	''' <summary>
 	''' This positions the cursor by zero-based row index after a Rewind. If Index &gt;=
-	''' RowCount, it moves RowCount times, ending one step past the last row. If Index &lt;= 0,
-	''' it stays on the first row.
+	''' RowCount, it moves RowCount - 1 times, ending on the last row. If Index &lt;= 0, it
+	''' stays on the first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		
@@ -648,7 +648,7 @@ Public MustInherit Class _CampanhaDescontoEmpresas
 					
 					Me.Rewind()
 					
-					For Counter = 0 To  MyBase.RowCount - 1
+					For Counter = 0 To  MyBase.RowCount - 2
 						Me.MoveNext()
 					Next
 	

@@ -291,13 +291,13 @@ End Function
 ''' <summary>
 ''' Positions the cursor by rewinding and stepping forward. Index 2 makes two MoveNext calls and
 ''' lands on the third row. Index 0 or below stays on the first row. With RowCount 3, any Index of 3
-''' or more makes three MoveNext calls, one step past the last row.
+''' or more makes two MoveNext calls, to the last row.
 ''' </summary>
 Public Sub Item(Index As Integer)
 
     If Index >= Me.RowCount Then
         Me.Rewind()
-        For counter As Integer = 0 To Me.RowCount - 1
+        For counter As Integer = 0 To Me.RowCount - 2
             Me.MoveNext()
         Next
     Else

@@ -979,15 +979,15 @@ Public MustInherit Class _CampanhaDescontoFaixasMesesAntec
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index.
     ''' With RowCount 5, Item(2) moves twice and lands on the third row. Item(0) or any negative
-    ''' index stays on the first row. Item(5) or higher moves five times and leaves the cursor
-    ''' past the last row.
+    ''' index stays on the first row. Item(5) or higher moves four times and leaves the cursor
+    ''' on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

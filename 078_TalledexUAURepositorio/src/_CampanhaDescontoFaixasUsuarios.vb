@@ -732,13 +732,13 @@ Public MustInherit Class _CampanhaDescontoFaixasUsuarios
     ''' Positions the cursor by stepping from the first row, so each call costs up to RowCount
     ''' moves. For example, Index 2 rewinds and then moves twice, landing on the third row.
     ''' Index 0 or any negative value stays on the first row. Index &gt;= RowCount moves
-    ''' RowCount times and ends past the last row.
+    ''' RowCount - 1 times and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

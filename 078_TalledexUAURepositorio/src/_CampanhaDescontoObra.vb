@@ -319,11 +319,11 @@ Public MustInherit Class _CampanhaDescontoObra
 		
 			Dim i as Integer
 
-			' An index at or past the last row steps forward RowCount times from the first row,
-			' which leaves the cursor past the last row.
+			' An index at or past the last row steps forward RowCount - 1 times from the first
+			' row, which leaves the cursor on the last row.
 			If (Index >= Me.RowCount) Then
 				Me.Rewind()
-				for i = 0 To RowCount - 1
+				for i = 0 To RowCount - 2
 					Me.MoveNext()
 				next
 				Return

@@ -390,15 +390,15 @@ Public MustInherit Class _CampanhaDescontoParcelas
 	''' <summary>
 	''' Moves to the zero-based row Index by rewinding and stepping forward, so the cost grows
 	''' with Index. For example, Index 2 calls MoveNext twice and lands on the third row. Index
-	''' 0 or negative stays on the first row. Index at or past RowCount steps RowCount times,
-	''' which leaves the cursor past the last row. With 3 rows that is three MoveNext calls.
+	''' 0 or negative stays on the first row. Index at or past RowCount steps RowCount - 1
+	''' times, which leaves the cursor on the last row. With 3 rows that is two MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

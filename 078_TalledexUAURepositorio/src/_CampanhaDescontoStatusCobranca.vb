@@ -1001,12 +1001,12 @@ Public MustInherit Class _CampanhaDescontoStatusCobranca
 	''' </summary>
 	Public sub Item(Index As Integer)
 		
-		' An index at or past RowCount steps RowCount times from the first row. For example,
-		' with RowCount 3 and Index 5 the cursor takes three steps and ends after the last
-		' row.
+		' An index at or past RowCount steps RowCount - 1 times from the first row. For
+		' example, with RowCount 3 and Index 5 the cursor takes two steps and ends on the
+		' last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()   
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

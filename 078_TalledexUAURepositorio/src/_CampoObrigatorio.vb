@@ -569,15 +569,15 @@ Public MustInherit Class _CampoObrigatorio
 
 		''' <summary>
 		''' The cursor starts from the first row and moves forward Index times. An Index of zero or
-		''' below stays on the first row. An Index at or above RowCount moves RowCount times, which
-		''' leaves the cursor past the last row.
+		''' below stays on the first row. An Index at or above RowCount moves RowCount - 1 times,
+		''' which leaves the cursor on the last row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			Dim i As Integer
 
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

@@ -826,13 +826,14 @@ Public MustInherit Class _CampoPer
     ''' <summary>
     ''' Positions the cursor by counting from the first row. Index 3 rewinds and steps 3 times,
     ''' landing on the fourth row. An index at or beyond RowCount does not throw; it steps
-    ''' RowCount times from the start, past the last row. Zero or a negative index only rewinds.
+    ''' RowCount - 1 times from the start, to the last row. Zero or a negative index only
+    ''' rewinds.
     ''' With RowCount 0 any index takes the first branch, and the loop body never runs.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To (MyBase.RowCount - 1)
+            For i As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
             Return

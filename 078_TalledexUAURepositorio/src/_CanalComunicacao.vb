@@ -424,13 +424,14 @@ Public MustInherit Class _CanalComunicacao
 	
     Public Overloads Sub Item(ByVal Index As Integer)
 
-        ' An Index of RowCount or more calls MoveNext RowCount times from the first row, leaving
-        ' the cursor past the last row. An Index of zero or less stays on the first row. Otherwise
-        ' Index is zero-based, so Index 3 means three MoveNext calls and lands on the fourth row.
+        ' An Index of RowCount or more calls MoveNext RowCount - 1 times from the first row,
+        ' leaving the cursor on the last row. An Index of zero or less stays on the first row.
+        ' Otherwise Index is zero-based, so Index 3 means three MoveNext calls and lands on the
+        ' fourth row.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim x As Integer
-            For x = 0 To Me.RowCount -1 
+            For x = 0 To Me.RowCount -2 
                 Me.MoveNext()
             Next
         

@@ -2019,12 +2019,12 @@ MustInherit Public Class _CapRHBancoHoras
 	''' <remarks>建议使用MoveNext以替代本函数</remarks>
 	''' </summary>
 	Public Shadows Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount moves through every row and leaves the cursor past the
-		' last one. For example, with 5 rows and Index 7, Rewind is followed by 5 MoveNext
+		' An index at or past RowCount moves through every row and leaves the cursor on the
+		' last row. For example, with 5 rows and Index 7, Rewind is followed by 4 MoveNext
 		' calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount-1
+			For i As Integer = 0 To Me.RowCount-2
 				Me.MoveNext()
 			Next
 			Exit Sub

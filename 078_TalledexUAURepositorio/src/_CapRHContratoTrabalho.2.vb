@@ -456,11 +456,10 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount moves RowCount times, which steps past the last row rather
-        ' than stopping on it.
+        ' An index at or past RowCount moves RowCount - 1 times, which steps to the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -570,14 +570,14 @@ Public MustInherit Class _CapRHEstagiario
 	''' </summary>
 	Public Overloads Sub Item(Index As Integer)
 
-		' Any index at or beyond RowCount leaves the cursor after the last row. With RowCount
-		' 3 and Index 5 there are three MoveNext calls from the first row, which pass all
-		' three rows.
+		' Any index at or beyond RowCount leaves the cursor on the last row. With RowCount 3
+		' and Index 5 there are two MoveNext calls from the first row, which reach the third
+		' row.
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
 
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 
 				Me.MoveNext()
 			Next

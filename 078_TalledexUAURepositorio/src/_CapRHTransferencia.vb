@@ -894,12 +894,12 @@ Public MustInherit Class _CapRHTransferencia
 
         ' Moves to the zero-based row Index by rewinding and stepping forward. Index 3 gives
         ' Rewind plus three MoveNext calls, which lands on the fourth row. An Index at or past
-        ' RowCount steps RowCount times and ends past the last row; zero or a negative Index
+        ' RowCount steps RowCount - 1 times and ends on the last row; zero or a negative Index
         ' ends on the first row.
         If Index >= RowCount Then
             Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

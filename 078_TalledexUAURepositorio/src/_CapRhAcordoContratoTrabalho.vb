@@ -2803,11 +2803,11 @@ Public MustInherit Class _CapRhAcordoContratoTrabalho
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or beyond RowCount is not rejected. The cursor instead steps RowCount
-        ' times from the first row, which takes it past the last row.
+        ' An Index at or beyond RowCount is not rejected. The cursor instead steps
+        ' RowCount - 1 times from the first row, which takes it to the last row.
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

@@ -1030,13 +1030,13 @@ Public MustInherit Class _CapRhAlocacao
   ''' Moves to a row by zero-based position, always counting forward from the first row, so each
   ''' call costs Index moves. For example, Index 2 rewinds and moves twice, which lands on the third
   ''' row. Zero or a negative index gives the first row. An index equal to or greater than RowCount
-  ''' moves past the last row.
+  ''' moves to the last row.
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 			Dim Iter As Integer
-			For Iter = 0 To MyBase.RowCount - 1
+			For Iter = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

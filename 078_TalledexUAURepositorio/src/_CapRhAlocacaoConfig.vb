@@ -418,12 +418,13 @@ Public MustInherit Class _CapRhAlocacaoConfig
     ''' This moves the cursor to a zero-based row index by rewinding and stepping forward, so
     ''' the cost grows with the index. Index 0 or any negative value stays on the first row.
     ''' Index 3 rewinds and calls MoveNext three times, which lands on the fourth row. An index
-    ''' of RowCount or more steps RowCount times from the start, which moves past the last row.
+    ''' of RowCount or more steps RowCount - 1 times from the start, which moves to the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To (MyBase.RowCount - 1)
+            For i As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -343,15 +343,15 @@ Public MustInherit Class _CapRhEmpresa
 	''' <summary>
 	''' Repositions the cursor by walking from the first row. For example, with RowCount 3,
 	''' Index 2 makes two MoveNext calls and lands on the third row. Index 0 or any negative
-	''' value stays on the first row. Index 3 or more makes RowCount moves and leaves the cursor
-	''' past the last row.
+	''' value stays on the first row. Index 3 or more makes RowCount - 1 moves and leaves the
+	''' cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

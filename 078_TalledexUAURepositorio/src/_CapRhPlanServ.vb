@@ -569,15 +569,15 @@ Partial Public MustInherit Class _CapRhPlanServ
 
     ''' <summary>
     ''' Positions by a zero-based index counted from the first row. Index &lt;= 0 gives the first
-    ''' row. Index &gt;= RowCount moves RowCount times, which is one step beyond the last row. With
-    ''' RowCount 5, Index 2 is Rewind plus 2 MoveNext, the third row; Index 7 is Rewind plus 5
+    ''' row. Index &gt;= RowCount moves RowCount - 1 times, which reaches the last row. With
+    ''' RowCount 5, Index 2 is Rewind plus 2 MoveNext, the third row; Index 7 is Rewind plus 4
     ''' MoveNext. Cost grows linearly with the index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

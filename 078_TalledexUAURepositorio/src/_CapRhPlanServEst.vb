@@ -187,14 +187,14 @@ Public MustInherit Class _CapRhPlanServEst
     ''' <summary>
     ''' Index is zero-based and the cursor is moved by rewinding and stepping forward, so cost
     ''' grows with Index. Index at or below zero lands on the first row. Index at or above
-    ''' RowCount steps RowCount times and leaves the cursor past the last row. Example: with
-    ''' RowCount 5, Index 3 ends on the fourth row and Index 9 moves five times.
+    ''' RowCount steps RowCount - 1 times and leaves the cursor on the last row. Example: with
+    ''' RowCount 5, Index 3 ends on the fourth row and Index 9 moves four times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -291,13 +291,13 @@ Public MustInherit Class _CapVendaEmpresa
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 2 takes two MoveNext calls and
 	''' lands on the third row. Index 0 or below stays on the first row. An index of RowCount or
-	''' more steps RowCount times, which goes past the last row.
+	''' more steps RowCount - 1 times, which goes to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

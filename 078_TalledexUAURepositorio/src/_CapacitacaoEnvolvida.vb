@@ -200,10 +200,10 @@ Public MustInherit Class _CapacitacaoEnvolvida
         ' moves. Index 0 or below leaves the cursor on the first row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            ' When Index is at or past RowCount, the cursor moves RowCount times from the
-            ' first row and ends past the last row (EOF), not on the last row. With 3 rows and
-            ' Index 5, it makes 3 moves and lands on EOF.
-            For i = 0 To MyBase.RowCount - 1
+            ' When Index is at or past RowCount, the cursor moves RowCount - 1 times from the
+            ' first row and ends on the last row. With 3 rows and Index 5, it makes 2 moves
+            ' and lands on the last row.
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

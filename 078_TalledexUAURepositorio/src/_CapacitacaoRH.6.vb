@@ -136,11 +136,11 @@ Partial Public MustInherit Class _CapacitacaoRH
       '<param name="Index">Indice do Registro desejado.</param>
       Dim i As Int32
 
-      ' An index at or past RowCount steps once per row from the first. With 3 rows that is 3
-      ' moves, which leaves the cursor beyond the last record rather than on it.
+      ' An index at or past RowCount steps once per row after the first. With 3 rows that is
+      ' 2 moves, which leaves the cursor on the last row.
       If Index >= MyBase.RowCount Then
          MyBase.Rewind()
-         For i = 0 To MyBase.RowCount - 1
+         For i = 0 To MyBase.RowCount - 2
             MyBase.MoveNext()
          Next
          Exit Sub

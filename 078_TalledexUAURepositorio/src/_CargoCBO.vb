@@ -569,12 +569,12 @@ Public MustInherit Class _CargoCBO
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. For example, Index 3 rewinds and then
 	''' advances three times to the fourth row. Index 0 or below stays on the first row. Index
-	''' at or past RowCount advances RowCount times, ending past the last row.
+	''' at or past RowCount advances RowCount - 1 times, ending on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	 If ( Index >= RowCount ) Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next i
 		Else If ( Index <= 0 ) Then

@@ -687,11 +687,11 @@ Public MustInherit Class _CargoEmpresa
 	''' rows, Index 3 gives 3 MoveNext calls and lands on the fourth row.
 	''' </summary>
 	Overloads Sub Item(ByVal Index as Integer)
-		' Any Index at or past RowCount steps RowCount times from the first row, which leaves the
-		' cursor past the last row.
+		' Any Index at or past RowCount steps RowCount - 1 times from the first row, which leaves
+		' the cursor on the last row.
 		If  Index >= Me.RowCount Then
 			Rewind()
-			For posicao as Integer = 0 To Me.RowCount - 1 Step 1
+			For posicao as Integer = 0 To Me.RowCount - 2 Step 1
 				MoveNext()
 			Next posicao
 		ElseIf  Index <= 0 Then

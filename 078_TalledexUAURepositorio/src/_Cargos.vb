@@ -1575,11 +1575,12 @@ Public MustInherit Class _Cargos
 	End Function
 
 	Public Overloads Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount rewinds and then moves forward RowCount times from the
-		' first row. For example, with RowCount 5 and Index 7, it makes five MoveNext calls.
+		' An index at or past RowCount rewinds and then moves forward RowCount - 1 times from
+		' the first row. For example, with RowCount 5 and Index 7, it makes four MoveNext
+		' calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For outerLoopCounter As Integer = 0 To RowCount - 1
+			For outerLoopCounter As Integer = 0 To RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

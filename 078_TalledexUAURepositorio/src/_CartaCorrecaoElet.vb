@@ -343,13 +343,13 @@ Public MustInherit Class _CartaCorrecaoElet
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. For
     ''' example, Index 2 gives two MoveNext calls and lands on the third row. Zero or a negative
-    ''' value stays on the first row. Index at or above RowCount steps RowCount times, one step
-    ''' beyond the last row.
+    ''' value stays on the first row. Index at or above RowCount steps RowCount - 1 times, to
+    ''' the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

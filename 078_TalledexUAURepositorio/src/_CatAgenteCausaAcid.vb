@@ -142,14 +142,14 @@ End Function
 ''' <summary>
 ''' Positions the cursor by counting MoveNext calls from the first row. Index 0 or less lands on
 ''' the first row. For example, Index 2 makes two moves and lands on the third row. An Index of
-''' RowCount or more makes RowCount moves, leaving the cursor past the last row.
+''' RowCount or more makes RowCount - 1 moves, leaving the cursor on the last row.
 ''' </summary>
 Public Sub Item(Index As Integer)
 
 	'Se o indice for maior que o numero de linas faz o rewind do resultset
        If Index >= Me.RowCount Then
            Me.Rewind()
-           For itemp As Integer = 0 To Me.RowCount - 1
+           For itemp As Integer = 0 To Me.RowCount - 2
                Me.MoveNext()
            Next
        ElseIf Index <= 0 Then

@@ -509,16 +509,16 @@ Protected overrides Function GetDeleteCommand() As Command
 	End Function
 
 	''' <summary>
-	''' Positions the cursor on the zero-based row Index. Values at or above RowCount move past the
-	''' last row, so the view ends at EOF. Zero or negative values go to the first row. Example:
-	''' with 3 rows, Index 2 makes two moves and lands on the third row, while Index 5 makes three
-	''' moves and ends past the end.
+	''' Positions the cursor on the zero-based row Index. Values at or above RowCount move to the
+	''' last row. Zero or negative values go to the first row. Example: with 3 rows, Index 2 makes
+	''' two moves and lands on the third row, while Index 5 makes two moves and ends on the last
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -656,13 +656,13 @@ Public MustInherit Class _CatTrabalho
 #Region "Over Sobre Carregas pro eixo x e tab"
     ''' <summary>
     ''' Positions the cursor on a zero-based row. An Index of 0 or below goes to the first row. An
-    ''' Index of RowCount or more steps RowCount times, one past the last row. Otherwise it steps
+    ''' Index of RowCount or more steps RowCount - 1 times, to the last row. Otherwise it steps
     ''' Index times: Index 2 lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -313,11 +313,11 @@ Public MustInherit Class _CatViabComposicao
 	''' first row. Index 2 rewinds and then makes two MoveNext calls, landing on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
-		' An Index at or beyond RowCount steps once per row from the start. With 3 rows, Index 7
-		' makes three moves.
+		' An Index at or beyond RowCount steps once per row after the first. With 3 rows, Index
+		' 7 makes two moves.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For idx As Int32 = 0 To Me.RowCount - 1
+			For idx As Int32 = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -729,16 +729,16 @@ Public MustInherit Class _CatViabProd
 
 #Region "Item"
 	''' <summary>
-	''' Index is clamped. At or past RowCount the cursor is moved RowCount times from the start,
-	''' which leaves it past the last row. At 0 or below it stays on the first row. Otherwise Index
-	''' 2 rewinds and moves twice, landing on the third row.
+	''' Index is clamped. At or past RowCount the cursor is moved RowCount - 1 times from the
+	''' start, which leaves it on the last row. At 0 or below it stays on the first row. Otherwise
+	''' Index 2 rewinds and moves twice, landing on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 		Dim i As Integer
 		
 		If index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 	        next
 	        return

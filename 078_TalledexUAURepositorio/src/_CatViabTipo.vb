@@ -582,12 +582,12 @@ Public MustInherit Class _CatViabTipo
     Public Overloads Sub Item(ByVal Index As Integer)
         Dim incr As Integer
 
-        ' An index at or past RowCount calls MoveNext RowCount times from the start, which
-        ' leaves the recordset past the last row (EOF) rather than on it. With 3 rows, Item(5)
-        ' moves 3 times and ends at EOF, while Item(2) moves twice and lands on the third row.
+        ' An index at or past RowCount calls MoveNext RowCount - 1 times from the start, which
+        ' leaves the recordset on the last row. With 3 rows, Item(5) moves 2 times and ends on
+        ' the last row, while Item(2) moves twice and lands on the third row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For incr = 0 To Me.RowCount - 1
+            For incr = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -490,13 +490,13 @@ Public MustInherit Class _CategComentAtendimentoUAUWEB
 		''' <summary>
 		''' Moves the cursor by rewinding and stepping forward, so each call costs Index steps.
 		''' Index 2 gives Rewind plus two MoveNext, which lands on the third row. Index &lt;= 0
-		''' lands on the first row. Index &gt;= RowCount steps RowCount times and ends past the last
-		''' row.
+		''' lands on the first row. Index &gt;= RowCount steps RowCount - 1 times and ends on the
+		''' last row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

@@ -289,12 +289,12 @@ Public MustInherit Class _CategComentTipoAtendimento
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount steps over every row, which leaves the cursor at EOF
-        ' with no current row.
+        ' An index at or past RowCount steps over every row, which leaves the cursor on the
+        ' last row.
         If Index >= MyBase.RowCount() Then
             MyBase.Rewind()
             Dim _count As Integer = 0
-            For _count = 0 To MyBase.RowCount() - 1
+            For _count = 0 To MyBase.RowCount() - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

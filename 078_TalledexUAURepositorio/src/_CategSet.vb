@@ -638,13 +638,14 @@ Public MustInherit Class _CategSet
     ''' Moves the view to the row at a zero-based Index by rewinding and stepping forward, so the
     ''' cost grows with Index. For example, Index 2 rewinds and calls MoveNext twice, which lands on
     ''' the third row. A zero or negative Index leaves the view on the first row. An Index at or
-    ''' beyond RowCount calls MoveNext once per row, which takes the view past the last row.
+    ''' beyond RowCount calls MoveNext once per row after the first, which takes the view to the
+    ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

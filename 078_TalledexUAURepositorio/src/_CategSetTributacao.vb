@@ -1350,14 +1350,15 @@ Public MustInherit Class _CategSetTributacao
 #Region "Seek Item"
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index. For example, Index 2 rewinds and moves
-	''' twice, landing on the third row. An Index at or past RowCount moves once per row, leaving
-	''' the cursor after the last row. Zero or a negative value rewinds to the first row. With no
-	''' rows, any Index of zero or more takes the first branch and makes no move.
+	''' twice, landing on the third row. An Index at or past RowCount moves once per row after
+	''' the first, leaving the cursor on the last row. Zero or a negative value rewinds to the
+	''' first row. With no rows, any Index of zero or more takes the first branch and makes no
+	''' move.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

@@ -300,7 +300,7 @@ Public MustInherit Class _CategoriaEquipamento
 	''' <summary>
 	''' Positions the recordset by counting MoveNext calls from the first row. Index is zero-based:
 	''' with three rows, Index 2 rewinds and moves twice to reach the third row. Index 5 rewinds and
-	''' moves three times, which is past the last row. Index 0 or below stays on the first row.
+	''' moves twice, which reaches the last row. Index 0 or below stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		
@@ -309,7 +309,7 @@ Public MustInherit Class _CategoriaEquipamento
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
-			For iCount = 0 To Me.RowCount - 1
+			For iCount = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

@@ -454,14 +454,14 @@ Public MustInherit Class _CategoriaSegmento
 
     ''' <summary>
     ''' The cursor moves by rewinding and then stepping forward, so the cost grows with Index. An
-    ''' Index at or below 0 stays on the first row. An Index at or above RowCount steps RowCount
-    ''' times, which ends past the last row. With 3 rows, Item(2) steps twice to the third row and
-    ''' Item(7) steps three times.
+    ''' Index at or below 0 stays on the first row. An Index at or above RowCount steps
+    ''' RowCount - 1 times, which ends on the last row. With 3 rows, Item(2) steps twice to the
+    ''' third row and Item(7) steps twice.
     ''' </summary>
     Public Sub Item(Index as Integer)
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

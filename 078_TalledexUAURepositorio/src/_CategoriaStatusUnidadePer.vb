@@ -635,12 +635,12 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index of RowCount or more calls MoveNext RowCount times from the first row, which
-        ' leaves the cursor past the last row. With 3 rows and Index 5 that is three moves,
-        ' and the cursor ends at EOF instead of on the last row.
+        ' An Index of RowCount or more calls MoveNext RowCount - 1 times from the first row,
+        ' which leaves the cursor on the last row. With 3 rows and Index 5 that is two moves,
+        ' and the cursor ends on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

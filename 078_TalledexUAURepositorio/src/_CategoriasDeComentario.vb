@@ -989,12 +989,12 @@ Public Class ColumnNames
     End Function
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or beyond RowCount moves the cursor past the last row. From the first row,
-        ' RowCount calls to MoveNext leave it after the last record.
+        ' An index at or beyond RowCount moves the cursor to the last row. From the first row,
+        ' RowCount - 1 calls to MoveNext leave it on the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

@@ -518,13 +518,13 @@ Public MustInherit Class _CategoriasDeComposicao
 
 	''' <summary>
 	''' Positions the cursor by index. Index &lt;= 0 goes to the first row. Index &gt;= RowCount
-	''' calls MoveNext RowCount times. Otherwise MoveNext runs Index times, so Index 2 lands on the
-	''' third row.
+	''' calls MoveNext RowCount - 1 times. Otherwise MoveNext runs Index times, so Index 2 lands on
+	''' the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

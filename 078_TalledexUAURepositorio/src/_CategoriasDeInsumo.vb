@@ -593,12 +593,12 @@ Public MustInherit Class _CategoriasDeInsumo
 	Public Overloads Sub Item(ByVal Index As Integer)
 		' Always rewinds first, then steps forward, so cost grows with Index. Index is zero-based:
 		' 2 means two MoveNext calls, reaching the third row. Index equal to or above rowCount
-		' moves past the last row, not only Index above it. Index of 0 or less stays on the first
+		' moves to the last row, not only Index above it. Index of 0 or less stays on the first
 		' row.
 		Dim i As Integer
 		If Index >= rowCount Then
 			rewind()
-			For i = 0 To rowCount -1
+			For i = 0 To rowCount -2
 			MoveNext()
 		Next
 			Exit Sub

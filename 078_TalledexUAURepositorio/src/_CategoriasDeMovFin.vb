@@ -508,15 +508,15 @@ Public MustInherit Class _CategoriasDeMovFin
 #Region "_CategoriasDeMovFinCollection"
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. For example,
-    ''' with 3 rows, Item(2) calls MoveNext twice. Item(5) calls it 3 times, as many times as
-    ''' there are rows. Item(0) and negative indexes only rewind. With no rows, no MoveNext is
-    ''' called.
+    ''' with 3 rows, Item(2) calls MoveNext twice. Item(5) calls it 2 times, one time fewer
+    ''' than there are rows. Item(0) and negative indexes only rewind. With no rows, no
+    ''' MoveNext is called.
     ''' </summary>
     Public Sub Item(Index As Int32)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

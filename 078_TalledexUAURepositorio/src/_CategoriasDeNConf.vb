@@ -577,11 +577,11 @@ Public MustInherit Class _CategoriasDeNConf
 		Dim i As Integer
 		
 		' Positions the cursor by stepping from the first row. With RowCount 5 and Index 7, it
-		' makes 5 MoveNext calls and ends past the last row. With Index 2 it makes two calls and
+		' makes 4 MoveNext calls and ends on the last row. With Index 2 it makes two calls and
 		' lands on the third row. Zero and negative indexes both land on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 				

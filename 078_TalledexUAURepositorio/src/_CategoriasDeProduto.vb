@@ -210,14 +210,14 @@ Public MustInherit Class _CategoriasDeProduto
 		''' <summary>
 		''' Moves the cursor to a zero-based row by rewinding and stepping forward. Index 3 rewinds
 		''' and calls MoveNext three times, which lands on the fourth row. Any Index at or past
-		''' RowCount steps RowCount times, which leaves the cursor past the last row. Index 0 or
+		''' RowCount steps RowCount - 1 times, which leaves the cursor on the last row. Index 0 or
 		''' below stays on the first row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Int32)
 			If(Index >= MyBase.RowCount) Then
 				 
 					 MyBase.Rewind()
-					For i As Integer = 0 To MyBase.RowCount - 1
+					For i As Integer = 0 To MyBase.RowCount - 2
 						MyBase.MoveNext()
 					Next
 

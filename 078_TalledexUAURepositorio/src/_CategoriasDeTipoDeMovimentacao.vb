@@ -293,12 +293,12 @@ Public MustInherit Class _CategoriasDeTipoDeMovimentacao
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An Index at or above RowCount advances RowCount times from the first row. For example,
-		' with 3 rows, Index 5 makes 3 MoveNext calls. Zero or a negative Index leaves the cursor
-		' on the first row.
+		' An Index at or above RowCount advances RowCount - 1 times from the first row. For
+		' example, with 3 rows, Index 5 makes 2 MoveNext calls. Zero or a negative Index leaves
+		' the cursor on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

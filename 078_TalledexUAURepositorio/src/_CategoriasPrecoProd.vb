@@ -998,11 +998,11 @@ Public MustInherit Class _CategoriasPrecoProd
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         ' Moves the cursor to a zero-based row. For example, with RowCount 5, Index 2 makes two
-        ' MoveNext calls from the first row and lands on the third row. Index 5 or more makes five
-        ' calls and ends at EOF. Index 0 or below stays on the first row.
+        ' MoveNext calls from the first row and lands on the third row. Index 5 or more makes four
+        ' calls and ends on the last row. Index 0 or below stays on the first row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -619,13 +619,13 @@ Public MustInherit Class _CategoriasViabilidade
     ''' <summary>
     ''' This positions the cursor by rewinding and stepping forward, so the cost grows with Index.
     ''' Index 3 rewinds and then calls MoveNext three times, landing on the fourth row. Zero or a
-    ''' negative value stays on the first row. An Index of RowCount or more steps RowCount times,
-    ''' one step past the last row.
+    ''' negative value stays on the first row. An Index of RowCount or more steps RowCount - 1
+    ''' times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
             Return

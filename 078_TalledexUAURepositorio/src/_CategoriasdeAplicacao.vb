@@ -496,7 +496,7 @@ Public MustInherit Class _CategoriasdeAplicacao
 
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. An index at or past RowCount steps
-	''' RowCount times from the first row, which leaves the cursor past the last row; zero or a
+	''' RowCount - 1 times from the first row, which leaves the cursor on the last row; zero or a
 	''' negative index stays on the first row. For example, Index 3 makes three MoveNext calls and
 	''' lands on the fourth row. With no rows loaded, any index of 0 or more takes the first branch
 	''' and the loop does not run.
@@ -504,7 +504,7 @@ Public MustInherit Class _CategoriasdeAplicacao
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For I As Integer = 0 To MyBase.RowCount - 1
+			For I As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1193,14 +1193,14 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobranca
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
     ''' cost grows with Index. For example, Index 2 rewinds and calls MoveNext twice, landing on
     ''' the third row. Index 0 or below lands on the first row. Index equal to or above RowCount
-    ''' steps RowCount times from the first row and ends past the last one.
+    ''' steps RowCount - 1 times from the first row and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer) 
 
         If Index >= MyBase.RowCount Then
             Dim i As Integer
             MyBase.Rewind
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext
             Next
          Exit Sub

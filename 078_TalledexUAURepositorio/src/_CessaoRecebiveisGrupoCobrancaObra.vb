@@ -542,14 +542,14 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobrancaObra
     ''' <summary>
     ''' Moves the cursor to a zero-based index by rewinding and stepping forward, so the cost
     ''' grows with Index. Index 0 or less lands on the first row. Index 3 makes three MoveNext
-    ''' calls and lands on the fourth row. An Index at or beyond RowCount steps RowCount times,
-    ''' which leaves the cursor past the last row.
+    ''' calls and lands on the fourth row. An Index at or beyond RowCount steps RowCount - 1
+    ''' times, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            For iCounter As Integer = 0 To MyBase.RowCount - 1
+            For iCounter As Integer = 0 To MyBase.RowCount - 2
                 Me.MoveNext()
             Next
         Else

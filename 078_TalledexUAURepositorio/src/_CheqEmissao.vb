@@ -834,15 +834,15 @@ Public MustInherit Class _CheqEmissao
 	''' Positions the cursor on a zero-based row by rewinding and stepping forward, so each call
 	''' costs up to Index moves. Example with RowCount 5: Item(0) or Item(-3) lands on the first
 	''' row. Item(2) makes two MoveNext calls and lands on the third row. Item(5) or Item(9)
-	''' makes five MoveNext calls.
+	''' makes four MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			' Stepping RowCount times from the first row passes the last row, so the cursor
-			' ends after it, not on it.
-			For i As Integer = 0 To Me.RowCount - 1
+			' Stepping RowCount - 1 times from the first row reaches the last row, so the
+			' cursor ends on it.
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -613,8 +613,8 @@ Public MustInherit Class _CidadeDePara
 
     ''' <summary>
     ''' Moves the cursor to row Index by rewinding and stepping forward. With RowCount 3, Item(2)
-    ''' lands on the third row, Item(0) or Item(-4) on the first, and Item(3) or Item(5) steps three
-    ''' times and ends past the last row, at EOF.
+    ''' lands on the third row, Item(0) or Item(-4) on the first, and Item(3) or Item(5) steps twice
+    ''' and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         
@@ -622,7 +622,7 @@ Public MustInherit Class _CidadeDePara
             MyBase.Rewind()
 
             Dim i As Integer
-            For i = 0 To CInt(MyBase.RowCount - 1)
+            For i = 0 To CInt(MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
         Else

@@ -1235,10 +1235,10 @@ End Function
         ''' on the fourth row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
-            ' Any Index at or past RowCount steps past the last row and leaves the cursor at EOF.
+            ' Any Index at or past RowCount steps to the last row.
             If (Index >= Me.RowCount) Then
                 Me.Rewind()
-                For i As Integer = 0 To Me.RowCount - 1 Step 1
+                For i As Integer = 0 To Me.RowCount - 2 Step 1
                     Me.MoveNext()
 
                 Next i

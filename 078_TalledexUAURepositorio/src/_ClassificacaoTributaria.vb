@@ -1251,13 +1251,13 @@ Public MustInherit Class _ClassificacaoTributaria
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or beyond RowCount walks RowCount steps from the first row, which leaves the
-        ' cursor one past the last row. For example, RowCount 3 and Index 7 move three times.
+        ' An index at or beyond RowCount walks RowCount - 1 steps from the first row, which leaves
+        ' the cursor on the last row. For example, RowCount 3 and Index 7 move twice.
         If Index >= RowCount Then
 
             Rewind()
 
-            For NF As Integer = 0 To RowCount - 1
+            For NF As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
 

@@ -377,14 +377,14 @@ Public MustInherit Class _CntDesembolso
 	''' <summary>
 	''' Positions the cursor by rewinding and then stepping forward, so the cost grows with Index.
 	''' Index 2 gives two MoveNext calls and lands on the third row. Index 0 or below lands on the
-	''' first row. Index at or past RowCount steps past the last row.
+	''' first row. Index at or past RowCount steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' Steps RowCount times from the first row, which leaves the cursor after the last row.
+		' Steps RowCount - 1 times from the first row, which leaves the cursor on the last row.
 		If (Index >= MyBase.RowCount) Then
 			 MyBase.Rewind()
-			 For i = 0 To MyBase.RowCount - 1
+			 For i = 0 To MyBase.RowCount - 2
 			  MyBase.MoveNext()
 			 Next
 			Return

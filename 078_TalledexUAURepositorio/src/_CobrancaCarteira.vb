@@ -797,16 +797,16 @@ Public MustInherit Class _CobrancaCarteira
 	''' Positions the cursor by rewinding and stepping forward, so each call costs Index moves no
 	''' matter where the cursor was. Index 2 makes two MoveNext calls and lands on the third row.
 	''' Zero or a negative index lands on the first row. An index of RowCount or more steps once per
-	''' row and ends past the last row, at EOF.
+	''' row after the first and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			' When RowCount is 0 the upper bound is -1, so the loop body never runs and the cursor
+			' When RowCount is 0 the upper bound is -2, so the loop body never runs and the cursor
 			' stays at the rewound position.
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

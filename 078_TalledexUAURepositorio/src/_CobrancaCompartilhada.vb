@@ -1320,17 +1320,16 @@ Public MustInherit Class _CobrancaCompartilhada
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index
     ''' 0 or below stays on the first row. For example, with RowCount = 3, Item(1) rewinds and
-    ''' moves once to the second row. Item(3) or more moves three times, which goes past the
-    ''' last row.
+    ''' moves once to the second row. Item(3) or more moves twice, which goes to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or beyond RowCount is not rejected. The cursor is moved RowCount times,
-        ' leaving it past the last row, and no exception is raised.
+        ' An index at or beyond RowCount is not rejected. The cursor is moved RowCount - 1
+        ' times, leaving it on the last row, and no exception is raised.
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

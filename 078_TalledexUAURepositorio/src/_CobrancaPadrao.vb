@@ -653,14 +653,14 @@ Public MustInherit Class _CobrancaPadrao
 	''' <summary>
 	''' Positions the cursor on zero-based row Index by rewinding and stepping forward; Index 2
 	''' means two MoveNext calls, landing on the third row. Values at or below zero stay on the
-	''' first row. Values at or beyond RowCount step RowCount times, one step past the last row.
+	''' first row. Values at or beyond RowCount step RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item (ByVal Index As Integer) 
 		Dim i As Integer
 		
 		If Index >= Me.RowCount Then
 			Me.Rewind
-			For i=0 To Me.RowCount - 1
+			For i=0 To Me.RowCount - 2
 				Me.MoveNext
 			Next
 			Exit Sub

@@ -662,11 +662,11 @@ End Set
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim row As Integer
-        ' An index at or past RowCount steps RowCount times from the first row, leaving the
-        ' cursor past the last row rather than raising an error.
+        ' An index at or past RowCount steps RowCount - 1 times from the first row, leaving
+        ' the cursor on the last row rather than raising an error.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For row = 0 To MyBase.RowCount - 1 Step 1
+            For row = 0 To MyBase.RowCount - 2 Step 1
                 MyBase.MoveNext()
             Next row
         ElseIf Index <= 0 Then

@@ -331,13 +331,12 @@ Public MustInherit Class _CobrancaPadraoOcorrenciasMotivo
 
 	Public Sub Item(ByVal Index As Integer)
 
-	' Index is clamped, not rejected. From RowCount upward, the cursor moves once per row from the
-	' start and ends one step past the last row. Zero or a negative index stays on the first row.
-	' With 4 rows, Item(2) makes two moves and lands on the third row, while Item(9) makes four
-	' moves.
+	' Index is clamped, not rejected. From RowCount upward, the cursor moves once per row after
+	' the first and ends on the last row. Zero or a negative index stays on the first row. With 4
+	' rows, Item(2) makes two moves and lands on the third row, while Item(9) makes three moves.
 	If Index >= MyBase.RowCount Then
 		MyBase.Rewind()
-		For i As Integer = 0 To MyBase.RowCount - 1 
+		For i As Integer = 0 To MyBase.RowCount - 2 
 			MyBase.MoveNext()
 		Next
 		Return

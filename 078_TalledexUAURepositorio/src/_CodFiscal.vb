@@ -426,11 +426,11 @@ Public MustInherit Class _CodFiscal
     ''' from the first row, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount steps past the last row, leaving the cursor at EOF.
+        ' An Index at or past RowCount steps to the last row.
         If (Index >= Me.RowCount) Then
             MyBase.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 MyBase.MoveNext()
 

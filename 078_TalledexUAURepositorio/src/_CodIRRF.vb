@@ -617,11 +617,11 @@ Public MustInherit Class _CodIRRF
 		' times, so it selects the fourth row. Zero or a negative Index only rewinds.
 		Dim i As Integer
 
-		' When Index is RowCount or higher, the cursor moves RowCount times from the first
-		' row, so any large value such as 9999999 gives the same position.
+		' When Index is RowCount or higher, the cursor moves RowCount - 1 times from the
+		' first row, so any large value such as 9999999 gives the same position.
 		If Index >= me.RowCount Then
 			Me.Rewind()
-			For i = 0 To me.RowCount-1
+			For i = 0 To me.RowCount-2
 				Me.MoveNext()
 			Next
 		Elseif Index <= 0 Then

@@ -3045,11 +3045,11 @@ Public MustInherit Class _CodigoImposto
 	''' fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount steps RowCount times. With 5 rows, Index 9 makes five
-		' moves, one more than Index 4 needs.
+		' An index at or past RowCount steps RowCount - 1 times. With 5 rows, Index 9 makes
+		' four moves, as many as Index 4 needs.
 		If Index >= Me.RowCount Then 
 			Me.Rewind() 
-			For i As Integer = 0 To Me.RowCount - 1 
+			For i As Integer = 0 To Me.RowCount - 2 
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then 

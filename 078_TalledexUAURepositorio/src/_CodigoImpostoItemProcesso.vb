@@ -601,13 +601,13 @@ Public MustInherit Class _CodigoImpostoItemProcesso
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount steps forward once per row, so the cursor ends after
-        ' the last row rather than on it. For example, RowCount 5 and Index 7 makes five
+        ' An index at or past RowCount steps forward once per row after the first, so the
+        ' cursor ends on the last row. For example, RowCount 5 and Index 7 makes four
         ' MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            Dim Count As Integer = Me.RowCount - 1
+            Dim Count As Integer = Me.RowCount - 2
             For i = 0 To Count
                 Me.MoveNext()
             Next

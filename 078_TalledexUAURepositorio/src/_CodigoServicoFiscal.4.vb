@@ -158,17 +158,17 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 
     ''' <summary>
     ''' Positions the cursor by moving forward from the first row. Index 0 or below stays on the
-    ''' first row. An Index of RowCount or more ends one step past the last row. For example,
-    ''' with 5 rows, Index 2 makes two MoveNext calls and lands on the third row, while Index 9
-    ''' makes five calls and lands past the end. With no rows, any Index just rewinds.
+    ''' first row. An Index of RowCount or more ends on the last row. For example, with 5 rows,
+    ''' Index 2 makes two MoveNext calls and lands on the third row, while Index 9 makes four
+    ''' calls and lands on the last row. With no rows, any Index just rewinds.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' RowCount moves from the first row go past the last row rather than onto it.
+        ' RowCount - 1 moves from the first row go to the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To (Me.RowCount - 1)
+            For i = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
         Else

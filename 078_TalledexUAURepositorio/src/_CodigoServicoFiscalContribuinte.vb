@@ -675,13 +675,13 @@ Public MustInherit Class _CodigoServicoFiscalContribuinte
 	''' <summary>
 	''' Each call rewinds first and then steps forward, so the cost grows with Index. Index 3 lands
 	''' on the fourth row. Index 0 or less stays on the first row. Index of RowCount or more steps
-	''' past the last row.
+	''' to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -2634,17 +2634,17 @@ Public MustInherit Class _CodigoServicoFiscalPessoa
 
     ''' <summary>
     ''' Moves the cursor by walking from the first row, so each call costs up to Index moves. An
-    ''' Index at or beyond RowCount walks RowCount times and leaves the cursor past the last
-    ''' row, at EOF. Zero or a negative Index lands on the first row. Example: with RowCount 5,
-    ''' Index 2 makes two MoveNext calls and stops on the third row, and Index 9 makes five
-    ''' calls and ends at EOF.
+    ''' Index at or beyond RowCount walks RowCount - 1 times and leaves the cursor on the last
+    ''' row. Zero or a negative Index lands on the first row. Example: with RowCount 5, Index 2
+    ''' makes two MoveNext calls and stops on the third row, and Index 9 makes four calls and
+    ''' ends on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

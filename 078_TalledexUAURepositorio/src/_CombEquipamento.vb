@@ -438,13 +438,13 @@ Public MustInherit Class _CombEquipamento
 
 		Dim i As Int32 = 0
 
-		' Index is clamped. At or past RowCount the cursor is moved RowCount times from the first
-		' row and ends at EOF; at zero or below it stays on the first row. Otherwise Index is
-		' zero-based: with 10 rows, Index 3 makes three MoveNext calls and lands on the fourth
-		' row.
+		' Index is clamped. At or past RowCount the cursor is moved RowCount - 1 times from the
+		' first row and ends on the last row; at zero or below it stays on the first row.
+		' Otherwise Index is zero-based: with 10 rows, Index 3 makes three MoveNext calls and
+		' lands on the fourth row.
 		If Index >= Me.RowCount Then 'metodo for para utillizar no dataGrid, MSFlex ou ColdFusion -> getRow()
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -766,11 +766,11 @@ Public MustInherit Class _ComentFornCot
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or beyond RowCount steps RowCount times, moving past the last row
-        ' instead of raising an error. With RowCount 5, Item(9) calls MoveNext five times.
+        ' An Index at or beyond RowCount steps RowCount - 1 times, moving to the last row
+        ' instead of raising an error. With RowCount 5, Item(9) calls MoveNext four times.
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -485,11 +485,11 @@ Public MustInherit Class _Comentario
 ''' first row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
-		' If Index is RowCount or more, the cursor steps through every row and ends past the last
-		' one (EOF) rather than throwing.
+		' If Index is RowCount or more, the cursor steps through every row and ends on the last
+		' row rather than throwing.
 		If Index >= MyBase.RowCount Then
 				Me.Rewind()
-				For i As Integer = 0 To MyBase.RowCount - 1
+				For i As Integer = 0 To MyBase.RowCount - 2
 					Me.MoveNext()
 				Next
 			Exit Sub

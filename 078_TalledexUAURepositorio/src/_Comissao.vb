@@ -1242,7 +1242,7 @@ Public MustInherit Class _Comissao
 	''' <summary>
 	''' Positions the recordset on the zero-based row Index by rewinding and stepping forward. With
 	''' RowCount 3, Index 1 stops on the second row and Index 0 or below on the first. Index 3 or
-	''' more steps 3 times and ends past the last row.
+	''' more steps 2 times and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -1250,7 +1250,7 @@ Public MustInherit Class _Comissao
 		' runs zero times.
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i as Int32 = 0 To Me.RowCount - 1
+			For i as Int32 = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

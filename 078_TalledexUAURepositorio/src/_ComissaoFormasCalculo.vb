@@ -770,13 +770,13 @@ Public MustInherit Class _ComissaoFormasCalculo
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. Index 0
     ''' or a negative value stays on the first row. Index 2 takes two MoveNext calls and lands on
-    ''' the third row. Any Index at or past RowCount steps RowCount times, which moves beyond the
+    ''' the third row. Any Index at or past RowCount steps RowCount - 1 times, which moves to the
     ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= CInt(Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To CInt(Me.RowCount)-1 Step +1
+            For i As Integer = 0 To CInt(Me.RowCount)-2 Step +1
                 Me.MoveNext()
             Next
             Return

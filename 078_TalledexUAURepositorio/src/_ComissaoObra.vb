@@ -708,7 +708,7 @@ Partial Public MustInherit Class _ComissaoObra
 
             ' Vai para o último registro que existe no recordset
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -1258,13 +1258,13 @@ Public MustInherit Class _ComissaoParcelamento : Inherits Talledex.UAU.DAL.SqlCl
     ''' forward twice, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount steps RowCount times from the first row. This leaves the
-        ' cursor past the last row.
+        ' An Index at or past RowCount steps RowCount - 1 times from the first row. This leaves
+        ' the cursor on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
             Dim i As Integer
-            For i = 0 To Me.RowCount-1
+            For i = 0 To Me.RowCount-2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1247,14 +1247,14 @@ Public MustInherit Class _ComissaoParcelasCalculo
 
     ''' <summary>
     ''' Positions the cursor on a zero-based row. An Index of 0 or less goes to the first row. An
-    ''' Index of RowCount or more moves past the last row. For example, with RowCount 5, Index 2
-    ''' rewinds and makes two MoveNext calls to reach the third row, while Index 7 makes five calls
-    ''' and ends after the last row.
+    ''' Index of RowCount or more moves to the last row. For example, with RowCount 5, Index 2
+    ''' rewinds and makes two MoveNext calls to reach the third row, while Index 7 makes four calls
+    ''' and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For y As Integer = 0 To MyBase.RowCount - 1
+            For y As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -402,13 +402,13 @@ Public MustInherit Class _ComissaoParcelasDesconsiderar
     ' Working with the current Row
     Sub Item(ByVal Index As Integer)
 
-        ' For an index at or past RowCount, MoveNext is called once per row starting from the
-        ' first row. This leaves the cursor one step past the last row; e.g. RowCount 3 with
-        ' Index 5 gives three moves.
+        ' For an index at or past RowCount, MoveNext is called once per row after the first
+        ' starting from the first row. This leaves the cursor on the last row; e.g. RowCount
+        ' 3 with Index 5 gives two moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

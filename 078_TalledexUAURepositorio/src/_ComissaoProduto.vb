@@ -675,7 +675,7 @@ Public MustInherit Class _ComissaoProduto
 	''' <summary>
 	''' Index is zero-based and counted from the first row. For example, with RowCount 5, Index 2
 	''' rewinds and then moves next twice, landing on the third row. An Index of 0 or less stays on
-	''' the first row, and an Index of RowCount or more moves past the last row to EOF.
+	''' the first row, and an Index of RowCount or more moves to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
@@ -683,7 +683,7 @@ Public MustInherit Class _ComissaoProduto
 		
 		If  Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -525,13 +525,13 @@ Public MustInherit Class _ComissaoUnidadePer
 
 	''' <summary>
 	''' Index is zero-based: 2 means Rewind then two MoveNext calls. Index 0 or below stays on the
-	''' first position. Index RowCount or above makes RowCount moves, which ends one past the last
+	''' first position. Index RowCount or above makes RowCount - 1 moves, which ends on the last
 	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 		 		Me.MoveNext()
 			Next
 

@@ -641,13 +641,13 @@ Public MustInherit Class _CompIns
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
 	''' cost grows with Index. An Index of 0 or less stops on the first row. An Index of
-	''' RowCount or more steps RowCount times, which is one step past the last row. With 5 rows,
-	''' Index 2 makes 2 steps and lands on the third row, while Index 9 makes 5 steps.
+	''' RowCount or more steps RowCount - 1 times, which reaches the last row. With 5 rows,
+	''' Index 2 makes 2 steps and lands on the third row, while Index 9 makes 4 steps.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			Rewind()
-			For Counter As Integer = 0 To MyBase.RowCount - 1
+			For Counter As Integer = 0 To MyBase.RowCount - 2
 				MoveNext()
 			Next
 			Return

@@ -1409,13 +1409,12 @@ Public MustInherit Class _CompInsGeral
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or beyond RowCount rewinds and takes RowCount steps from the first row. That
-		' is one more step than reaching the last row needs. Example: RowCount 5 and Index 9 give
-		' five MoveNext calls.
+		' An Index at or beyond RowCount rewinds and takes RowCount - 1 steps from the first row.
+		' Example: RowCount 5 and Index 9 give four MoveNext calls.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 

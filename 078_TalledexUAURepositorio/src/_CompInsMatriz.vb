@@ -557,13 +557,13 @@ Partial Public MustInherit Class _CompInsMatriz
 	''' <summary>
 	''' Puts the cursor on the zero-based row Index by rewinding and stepping forward. Index 0
 	''' or below stays on the first row, and Index 2 steps twice to reach the third row. Index
-	''' at or above RowCount steps RowCount times; with RowCount 3 that ends one step past the
-	''' last row.
+	''' at or above RowCount steps RowCount - 1 times; with RowCount 3 that ends on the last
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 				Exit Sub

@@ -1414,9 +1414,9 @@ Public MustInherit Class _Composicoes
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' Index 7 with RowCount 5 steps five times, the same as Index 5. Counting from the
+            ' Index 7 with RowCount 5 steps four times, the same as Index 5. Counting from the
             ' first row, that many steps pass the last row.
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

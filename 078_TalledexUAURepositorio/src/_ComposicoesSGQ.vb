@@ -1242,13 +1242,13 @@ End If
     Public Sub Item(Index As System.Int32)
         Dim i As System.Int32
         ' Cursor positioning is linear from the first row on every call. An index of zero or
-        ' less stops on the first row. An index at or past RowCount moves RowCount times and
-        ' ends after the last row. With RowCount 3, Index 5 makes three MoveNext calls and
-        ' leaves the cursor past the end, while Index 2 makes two calls and lands on the third
-        ' row.
+        ' less stops on the first row. An index at or past RowCount moves RowCount - 1 times
+        ' and ends on the last row. With RowCount 3, Index 5 makes two MoveNext calls and
+        ' leaves the cursor on the last row, while Index 2 makes two calls and lands on the
+        ' third row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -513,15 +513,15 @@ Public MustInherit Class _CondicaoAmbientalTrabalho
 	End Function
 	
 	''' <summary>
-	''' Moves the cursor to a zero-based row. An index at or past RowCount steps RowCount times
-	''' from the start, which leaves the cursor past the last row. Zero or a negative index
+	''' Moves the cursor to a zero-based row. An index at or past RowCount steps RowCount - 1
+	''' times from the start, which leaves the cursor on the last row. Zero or a negative index
 	''' stays at the position Rewind leaves. For example, Index 2 means two MoveNext calls,
-	''' giving the third row; with RowCount 5, Index 7 makes five calls.
+	''' giving the third row; with RowCount 5, Index 7 makes four calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer) 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For x As Integer = 0 To MyBase.RowCount-1
+			For x As Integer = 0 To MyBase.RowCount-2
 				MyBase.MoveNext
 			Next
 			Exit Sub

@@ -1179,13 +1179,13 @@ Public MustInherit Class _ConfigAprovacaoGrupoDeEmpresa
 	    ''' negative index only rewinds.
 	    ''' </summary>
 	    Public Sub Item(ByVal Index as Integer)
-		    ' An index at or beyond the end steps RowCount times. The cursor then ends one step
-		    ' past where Item(RowCount - 1) would leave it, so there is no current row afterwards.
-		    ' With RowCount 3, Item(5) calls MoveNext three times. With an empty set and Item(0),
-		    ' this branch is taken and the loop runs zero times.
+		    ' An index at or beyond the end steps RowCount - 1 times. The cursor then ends where
+		    ' Item(RowCount - 1) would leave it, on the last row. With RowCount 3, Item(5) calls
+		    ' MoveNext twice. With an empty set and Item(0), this branch is taken and the loop
+		    ' runs zero times.
 		    If (Index >= MyBase.RowCount) Then
 	            MyBase.Rewind
-				For i as Integer = 0 To MyBase.RowCount - 1
+				For i as Integer = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 				Return

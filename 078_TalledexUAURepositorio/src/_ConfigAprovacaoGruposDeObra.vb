@@ -498,13 +498,13 @@ Public MustInherit Class _ConfigAprovacaoGruposDeObra
 	''' <summary>
 	''' Index is zero-based and counted from the first row. With RowCount 5, Index 3 rewinds and
 	''' then moves 3 times, reaching the fourth row. Index 0 or a negative value stays on the
-	''' first row. Index 5 or more moves 5 times, one move past the last row.
+	''' first row. Index 5 or more moves 4 times, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= RowCount Then
 			Rewind()
 			Dim i As Integer
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -300,9 +300,9 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 	
 	''' <summary>
 	''' Index is zero-based. Index 0 or less stays on the first row, and Index 2 ends on the
-	''' third row. Index RowCount or more moves past the last row to EOF. For example, with 3
-	''' rows and Index 5, MoveNext is called 3 times. The cursor is always rewound first, so the
-	''' result does not depend on the previous position.
+	''' third row. Index RowCount or more moves to the last row. For example, with 3 rows and
+	''' Index 5, MoveNext is called 2 times. The cursor is always rewound first, so the result
+	''' does not depend on the previous position.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim idx As Integer
@@ -310,7 +310,7 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind
 			
-			For idx = 0 To (MyBase.RowCount - 1)
+			For idx = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext
 			Next
 		Else

@@ -605,13 +605,13 @@ Public MustInherit Class _ConfigAtendimentoUAUWEB
 		End Function
 
         Public Sub Item(ByVal Index As Integer)
-            ' Any index at or past RowCount leaves the cursor after the last row: Rewind, then
-            ' RowCount calls to MoveNext. With 3 rows and Index 5, three moves reach EOF. With no
-            ' rows, every Index lands here and the loop does not run.
+            ' Any index at or past RowCount leaves the cursor on the last row: Rewind, then
+            ' RowCount - 1 calls to MoveNext. With 3 rows and Index 5, two moves reach the last
+            ' row. With no rows, every Index lands here and the loop does not run.
             If Index >= Me.RowCount() Then
 
                 Me.Rewind()
-                For index1 As Integer = 0 To Me.RowCount() - 1
+                For index1 As Integer = 0 To Me.RowCount() - 2
                     Me.MoveNext()
                 Next
                 Exit Sub

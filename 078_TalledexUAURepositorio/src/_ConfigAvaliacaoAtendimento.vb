@@ -764,7 +764,7 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 
 	''' <summary>
 	''' Index is zero based. With 3 rows, Item(2) rewinds and calls MoveNext twice, landing on
-	''' the third row. Any Index of 3 or more moves 3 times, leaving the cursor past the last
+	''' the third row. Any Index of 3 or more moves 2 times, leaving the cursor on the last
 	''' row. Index 0 or a negative Index leaves it on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
@@ -772,7 +772,7 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 		If Index >= Me.RowCount Then
 			Rewind()
 			
-			For i As Integer = 0 To (Me.RowCount - 1)
+			For i As Integer = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 		Else

@@ -345,11 +345,11 @@ Public MustInherit Class _ConfigCadObrigatorio
    ''' </summary>
    Public Sub Item(ByVal Index As Integer)
       Dim cont As Integer
-      ' At or beyond RowCount it steps RowCount times, one more than reaching the last row
-      ' needs. With 10 rows and Index 15 it makes 10 moves.
+      ' At or beyond RowCount it steps RowCount - 1 times. With 10 rows and Index 15 it
+      ' makes 9 moves.
       If Index >= MyBase.RowCount Then
          MyBase.Rewind()
-         For cont = 0 To (MyBase.RowCount - 1)
+         For cont = 0 To (MyBase.RowCount - 2)
             MyBase.MoveNext()
          Next
       Else

@@ -987,14 +987,14 @@ Inherits SqlClientEntity
         Public Sub Item(ByVal Index As Integer)
             Dim i As Integer
 
-            ' An index at or past RowCount moves RowCount steps from the first row and ends past
-            ' the last row. With RowCount 3 and Index 5, three MoveNext calls leave the cursor at
-            ' EOF.
+            ' An index at or past RowCount moves RowCount - 1 steps from the first row and ends
+            ' on the last row. With RowCount 3 and Index 5, two MoveNext calls leave the cursor
+            ' on the last row.
             If Index >= Me.RowCount
 
                 Me.Rewind()
 
-                For i = 0 To Me.RowCount - 1
+                For i = 0 To Me.RowCount - 2
                     Me.MoveNext()
                 Next
             

@@ -349,15 +349,15 @@ Public MustInherit Class _ConfigCapVendaGrupoDeEmpresa
 
     ''' <summary>
     ''' Moves the cursor to row Index, counting from zero. With RowCount 5, Item(2) rewinds and
-    ''' moves twice, to the third row. Item(-1) stays on the first row. Item(7) moves five times,
-    ''' which leaves the cursor after the last row.
+    ''' moves twice, to the third row. Item(-1) stays on the first row. Item(7) moves four times,
+    ''' which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer) 
 
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

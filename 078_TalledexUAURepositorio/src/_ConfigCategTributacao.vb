@@ -821,7 +821,7 @@ Public MustInherit Class _ConfigCategTributacao
 	''' <summary>
 	''' This positions the cursor on the zero-based row Index. For example, Index 2 means two
 	''' MoveNext calls from the first row, landing on the third. Index 0 or below stays on the first
-	''' row. Index at or past RowCount makes RowCount moves, which leaves the cursor past the last
+	''' row. Index at or past RowCount makes RowCount - 1 moves, which leaves the cursor on the last
 	''' row.
 	''' </summary>
 	Sub Item(ByVal Index As Integer)
@@ -831,7 +831,7 @@ Public MustInherit Class _ConfigCategTributacao
 			Me.Rewind()
 			Dim i As Integer
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 

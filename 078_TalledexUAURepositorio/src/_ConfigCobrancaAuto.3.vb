@@ -360,11 +360,11 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index at or past RowCount calls MoveNext once for every row, starting from the
-        ' first one.
+        ' An index at or past RowCount calls MoveNext once for every row after the first,
+        ' starting from the first one.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -385,12 +385,12 @@ Public MustInherit Class _ConfigCobrancaAutoStatusCob
 
 	Public Overloads Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount performs RowCount moves and leaves the cursor after the
-		' last row. Zero or a negative index selects the first row. Any other index moves that
-		' many times from the first row, so Index 2 lands on the third row.
+		' An index at or past RowCount performs RowCount - 1 moves and leaves the cursor on
+		' the last row. Zero or a negative index selects the first row. Any other index moves
+		' that many times from the first row, so Index 2 lands on the third row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i as integer = 0 To (Me.RowCount - 1)
+			For i as integer = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

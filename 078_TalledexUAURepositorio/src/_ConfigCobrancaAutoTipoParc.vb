@@ -717,10 +717,10 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParc
 
             MyBase.Rewind()
 
-            ' When Index is RowCount or more, the loop makes RowCount moves from the first
-            ' row, which leaves the cursor past the last row. With RowCount 3 and Index 5 it
-            ' makes three moves and ends at EOF.
-            For i As Integer = 0 To RowCount - 1
+            ' When Index is RowCount or more, the loop makes RowCount - 1 moves from the
+            ' first row, which leaves the cursor on the last row. With RowCount 3 and Index
+            ' 5 it makes two moves and ends on the last row.
+            For i As Integer = 0 To RowCount - 2
 
                 MyBase.MoveNext()
 

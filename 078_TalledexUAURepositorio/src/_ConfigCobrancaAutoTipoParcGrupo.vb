@@ -326,7 +326,7 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParcGrupo
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 2 calls MoveNext twice,
 	''' landing on the third row. Index 0 or a negative index stays on the first row. An index
-	''' of RowCount or more steps RowCount times, one step past the last row.
+	''' of RowCount or more steps RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
@@ -334,7 +334,7 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParcGrupo
 
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -701,17 +701,17 @@ Public MustInherit Class _ConfigContabilGrupoDeEmpresa
 
 		''' <summary>
 		''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so
-		''' each call costs Index moves. An Index at or past RowCount steps RowCount times, which
-		''' leaves the cursor one step beyond the last row. Zero or a negative Index leaves the
-		''' cursor where Rewind puts it. With RowCount 3, Index 1 gives the second row, and Index 7
-		''' gives three moves, past the last row. With RowCount 0, any Index takes the first branch
-		''' and only Rewind runs.
+		''' each call costs Index moves. An Index at or past RowCount steps RowCount - 1 times,
+		''' which leaves the cursor on the last row. Zero or a negative Index leaves the cursor
+		''' where Rewind puts it. With RowCount 3, Index 1 gives the second row, and Index 7 gives
+		''' two moves, to the last row. With RowCount 0, any Index takes the first branch and only
+		''' Rewind runs.
 		''' </summary>
 		Public Sub Item(Index As Integer)
 			If Index >= RowCount Then
 				Rewind()
 
-				For i As Integer = 0 To RowCount - 1 Step 1
+				For i As Integer = 0 To RowCount - 2 Step 1
 					MoveNext()
 				Next
 

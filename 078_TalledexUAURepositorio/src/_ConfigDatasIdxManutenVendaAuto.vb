@@ -353,13 +353,13 @@ Public MustInherit Class _ConfigDatasIdxManutenVendaAuto
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount moves past the last row and leaves EOF. Zero or a
-        ' negative value selects the first row. Any other value rewinds and advances Index
-        ' times, so with RowCount 5, Index 2 selects the third row. Each call walks from the
-        ' start, so the cost grows with Index.
+        ' An Index at or past RowCount moves to the last row. Zero or a negative value
+        ' selects the first row. Any other value rewinds and advances Index times, so with
+        ' RowCount 5, Index 2 selects the third row. Each call walks from the start, so the
+        ' cost grows with Index.
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

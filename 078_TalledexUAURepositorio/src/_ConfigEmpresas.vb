@@ -161,12 +161,12 @@ Partial Public MustInherit Class _ConfigEmpresas
         ''' <summary>
         ''' Positions the cursor on the zero-based row Index. Index 2 rewinds and moves twice,
         ''' landing on the third row. Zero or a negative Index stays on the first row. An Index at
-        ''' or past RowCount steps RowCount times, past the last row.
+        ''' or past RowCount steps RowCount - 1 times, to the last row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
             If Index >= Me.RowCount Then
                 Me.Rewind()
-                For I As Integer = 0 To Me.RowCount - 1
+                For I As Integer = 0 To Me.RowCount - 2
                     Me.MoveNext()
                 Next
                 Exit Sub

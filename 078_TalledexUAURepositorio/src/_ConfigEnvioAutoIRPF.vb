@@ -376,13 +376,13 @@ Public MustInherit Class _ConfigEnvioAutoIRPF
 
 	Public Sub Item(ByVal Index As Integer)
 
-		' Positions are zero-based. Any Index at or past RowCount moves past the last row, so
-		' the cursor ends at EOF. Any Index of zero or below stays on the first row. Index 2
-		' makes two MoveNext calls and lands on the third row.
+		' Positions are zero-based. Any Index at or past RowCount moves to the last row. Any
+		' Index of zero or below stays on the first row. Index 2 makes two MoveNext calls and
+		' lands on the third row.
 		If (Index >= MyBase.RowCount) Then
 			Me.Rewind()
 
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				Me.MoveNext()
 			Next
 

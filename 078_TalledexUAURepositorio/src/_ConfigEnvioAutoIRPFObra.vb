@@ -389,12 +389,12 @@ Partial Public MustInherit Class _ConfigEnvioAutoIRPFObra
     ''' with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps past the last row and leaves the cursor at EOF. With
-        ' RowCount 3, Item(5) calls MoveNext three times.
+        ' An index at or past RowCount steps to the last row. With RowCount 3, Item(5) calls
+        ' MoveNext twice.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For count As Integer = 0 To Me.RowCount - 1
+            For count As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

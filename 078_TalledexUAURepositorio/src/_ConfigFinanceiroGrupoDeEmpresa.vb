@@ -559,7 +559,7 @@ Public MustInherit Class _ConfigFinanceiroGrupoDeEmpresa
 		'o Ponteiro é movimentado para a última posição 
 		If Not (Index < Me.RowCount) Then
 			MyBase.Rewind()
-			For i = 0 To (Me.RowCount - 1)
+			For i = 0 To (Me.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 			Exit Sub

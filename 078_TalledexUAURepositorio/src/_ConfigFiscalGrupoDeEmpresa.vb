@@ -3232,11 +3232,11 @@ Public MustInherit Class _ConfigFiscalGrupoDeEmpresa
 
 #Region "Item"
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount walks RowCount steps from the first row, leaving the cursor
-        ' past the last row. For example, with 3 rows, Item(5) calls MoveNext 3 times.
+        ' An index at or past RowCount walks RowCount - 1 steps from the first row, leaving the
+        ' cursor on the last row. For example, with 3 rows, Item(5) calls MoveNext 2 times.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1561,8 +1561,8 @@ Public MustInherit Class _ConfigGestaoFinImob
 
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. An Index of 0 or less goes to the first row,
-	''' and an Index equal to or past RowCount moves past the last row. With 5 rows, Item(2) rewinds
-	''' and moves twice to the third row, and Item(9) moves five times, past the fifth. Every call
+	''' and an Index equal to or past RowCount moves to the last row. With 5 rows, Item(2) rewinds
+	''' and moves twice to the third row, and Item(9) moves four times, to the fifth. Every call
 	''' starts from Rewind, so the cost grows with Index.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
@@ -1570,7 +1570,7 @@ Public MustInherit Class _ConfigGestaoFinImob
 		If Index >= MyBase.RowCount Then
 
 			MyBase.Rewind()
-            For i As Integer = 0 To (MyBase.RowCount - 1)
+            For i As Integer = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 

@@ -867,11 +867,11 @@ Public MustInherit Class _ConfigGestaoFinImobCCorrente
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' Any index at or past RowCount moves past the last row. Index 0 or any negative value
+        ' Any index at or past RowCount moves to the last row. Index 0 or any negative value
         ' lands on the first row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For tmp As Integer = 0 To Me.RowCount - 1
+            For tmp As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -361,14 +361,14 @@ Public MustInherit Class _ConfigGestaoFinImobEmail
 
     Public Sub Item(ByVal Index As Int32)
 
-        ' An index at or past RowCount rewinds and then moves RowCount times from the first row,
-        ' which leaves the cursor past the last row. Cost grows with the index, because every call
-        ' starts again from the first row.
+        ' An index at or past RowCount rewinds and then moves RowCount - 1 times from the first
+        ' row, which leaves the cursor on the last row. Cost grows with the index, because every
+        ' call starts again from the first row.
         If (Index >= MyBase.RowCount) Then
 
             MyBase.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1 Step 1
+            For i As Integer = 0 To MyBase.RowCount - 2 Step 1
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -370,14 +370,14 @@ Public MustInherit Class _ConfigGestaoFinImobEmailExcecao
     ''' <summary>
     ''' Item positions the cursor by counting MoveNext calls from Rewind. Index 3 gives three
     ''' moves, 0 or a negative index stays at the rewound position, and an Index at or past
-    ''' RowCount moves RowCount times. Every call starts over from Rewind, so the cost grows
-    ''' with Index.
+    ''' RowCount moves RowCount - 1 times. Every call starts over from Rewind, so the cost
+    ''' grows with Index.
     ''' </summary>
     Public Sub [Item](ByVal Index As Integer)
         Dim i As Integer = 0
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

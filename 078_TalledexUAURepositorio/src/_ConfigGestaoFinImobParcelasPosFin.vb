@@ -323,10 +323,10 @@ End Sub
   ''' 2 rewinds and moves twice, landing on the third row.
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
-      ' Any Index at or past RowCount moves past the last row and leaves the cursor at EOF.
+      ' Any Index at or past RowCount moves to the last row.
       If Index >= Me.RowCount Then
           Me.Rewind()
-          For i As Integer = 0 To Me.RowCount - 1
+          For i As Integer = 0 To Me.RowCount - 2
               Me.MoveNext()
           Next
           Return

@@ -355,12 +355,12 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasPreFin
 	Public Sub Item(ByVal Index As Integer)
 		Dim counter As Integer
 
-		' An Index at or past RowCount steps RowCount times, leaving the position one step
-		' beyond the last row. With RowCount 5 and Index 7, the row is advanced 5 times.
+		' An Index at or past RowCount steps RowCount - 1 times, leaving the position on
+		' the last row. With RowCount 5 and Index 7, the row is advanced 4 times.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For counter = 0 To (Me.RowCount - 1)
+			For counter = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 			Return

@@ -277,13 +277,13 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasRecebidas
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so each call costs Index moves.
     ''' With RowCount 3, Index 2 ends on the third row. Index 0 or any negative value ends on
-    ''' the first row. Index 3 or more steps past the last row.
+    ''' the first row. Index 3 or more steps to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For ind As Int32 = 0 To MyBase.RowCount - 1
+            For ind As Int32 = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next ind
         ElseIf Index <= 0 Then

@@ -473,14 +473,14 @@ Public MustInherit Class _ConfigIntegracoes
 
     ''' <summary>
     ''' Index runs from 0. Index 0 or less positions on the first row. Index RowCount or more
-    ''' moves RowCount times from the start, which leaves the cursor past the last row. Example
-    ''' with RowCount 3: Index 2 rewinds and moves twice, landing on the third row. Index 5
-    ''' moves three times and ends past the end.
+    ''' moves RowCount - 1 times from the start, which leaves the cursor on the last row.
+    ''' Example with RowCount 3: Index 2 rewinds and moves twice, landing on the third row.
+    ''' Index 5 moves twice and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

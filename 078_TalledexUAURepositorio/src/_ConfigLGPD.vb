@@ -297,11 +297,11 @@ Public MustInherit Class _ConfigLGPD
        ''' first row.
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)			
-		' An Index at or beyond RowCount steps RowCount times from the start. That leaves the
-		' cursor past the last row instead of raising an error.
+		' An Index at or beyond RowCount steps RowCount - 1 times from the start. That leaves
+		' the cursor on the last row instead of raising an error.
 		If Index >= Me.RowCount Then
 			Me.Rewind
-			For i1 As Integer = 0 To Me.RowCount - 1
+			For i1 As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next
 			  

@@ -677,12 +677,11 @@ Public MustInherit Class _ConfigLayoutTela
 
     Public Overloads Sub Item(ByVal Index As Integer)
         Dim u As Integer
-        ' An index at or past RowCount moves past the last row, so the cursor ends at EOF. A
-        ' negative index behaves like zero. Otherwise the cursor is moved from the first row Index
-        ' times.
+        ' An index at or past RowCount moves to the last row. A negative index behaves like zero.
+        ' Otherwise the cursor is moved from the first row Index times.
         If Index >= RowCount Then
             Me.Rewind()
-            For u = 0 To RowCount - 1
+            For u = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

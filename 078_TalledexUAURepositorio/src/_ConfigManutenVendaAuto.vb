@@ -1278,11 +1278,11 @@ Public MustInherit Class _ConfigManutenVendaAuto
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
-        ' An index at or beyond RowCount steps RowCount times, which moves past the last row
-        ' instead of stopping on it.
+        ' An index at or beyond RowCount steps RowCount - 1 times, which moves to the last
+        ' row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i as Integer = 0 to Me.RowCount - 1
+            For i as Integer = 0 to Me.RowCount - 2
                 Me.MoveNext()
             Next
         Elseif Index <= 0 Then

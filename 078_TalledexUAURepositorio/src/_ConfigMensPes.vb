@@ -426,7 +426,7 @@ Public MustInherit Class _ConfigMensPes
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward Index times, so each call costs up to
     ''' RowCount moves. Index 3 lands on the fourth row, and Index 0 or less lands on the first. An
-    ''' Index at or past RowCount steps RowCount times, past the last row.
+    ''' Index at or past RowCount steps RowCount - 1 times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim idx as Integer
@@ -434,7 +434,7 @@ Public MustInherit Class _ConfigMensPes
         If index >= Me.RowCount Then
         	Me.Rewind()
         
-            For idx = 0 to Me.RowCount - 1
+            For idx = 0 to Me.RowCount - 2
                 Me.MoveNext()
             Next
             

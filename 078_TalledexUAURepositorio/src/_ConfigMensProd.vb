@@ -1151,17 +1151,17 @@ Public MustInherit Class _ConfigMensProd
 
     ''' <summary>
     ''' Positions the cursor by stepping forward from where Rewind leaves it, so the cost grows
-    ''' with Index. An Index at or past RowCount steps RowCount times and leaves the cursor
-    ''' beyond the last row. An Index of zero or less only rewinds. For example, with 10 rows
+    ''' with Index. An Index at or past RowCount steps RowCount - 1 times and leaves the cursor
+    ''' on the last row. An Index of zero or less only rewinds. For example, with 10 rows
     ''' Item(3) makes three MoveNext calls and lands on the fourth row, while Item(15) makes
-    ''' ten.
+    ''' nine.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

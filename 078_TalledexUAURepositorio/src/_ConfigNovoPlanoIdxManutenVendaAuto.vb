@@ -2264,11 +2264,11 @@ Public MustInherit Class _ConfigNovoPlanoIdxManutenVendaAuto
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' If Index is at or past RowCount, the cursor moves past the last row and ends at EOF.
-		' For example, RowCount 3 and Index 5 give a rewind, then 3 MoveNext calls, then EOF.
+		' If Index is at or past RowCount, the cursor moves to the last row. For example,
+		' RowCount 3 and Index 5 give a rewind, then 2 MoveNext calls, ending on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -902,15 +902,15 @@ End Class
 	End Function
 
 	''' <summary>
-	''' Positions are zero based. An Index at or past RowCount moves past the last row, and zero
-	''' or a negative value goes to the first row. With 3 rows, Index 5 makes 3 moves, and Index
+	''' Positions are zero based. An Index at or past RowCount moves to the last row, and zero
+	''' or a negative value goes to the first row. With 3 rows, Index 5 makes 2 moves, and Index
 	''' 2 makes 2 moves to reach the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		' If Position > Rows, Setting Position to End.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

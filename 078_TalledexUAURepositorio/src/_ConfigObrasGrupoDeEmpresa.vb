@@ -756,15 +756,15 @@ Public MustInherit Class _ConfigObrasGrupoDeEmpresa
 	
 	''' <summary>
 	''' Positions the cursor by walking from the first row. Index 0 or below stays on the first row.
-	''' Index 2 moves twice, to the third row. With RowCount 3 and Index 5, the cursor makes three
-	''' moves and ends past the last row (EOF).
+	''' Index 2 moves twice, to the third row. With RowCount 3 and Index 5, the cursor makes two
+	''' moves and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		If Index >= RowCount Then
 			Rewind()
 		
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 		

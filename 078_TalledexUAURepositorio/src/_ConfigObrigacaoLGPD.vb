@@ -608,14 +608,14 @@ Public MustInherit Class _ConfigObrigacaoLGPD
 
 	''' <summary>
 	''' Positions the recordset by stepping forward from the first row. An Index at or beyond
-	''' RowCount steps past the last row and leaves it at EOF. Zero or negative indexes stay on the
-	''' first row. For example, with 3 rows, Item(2) makes 2 moves and lands on the third row, and
-	''' Item(5) makes 3 moves and ends at EOF.
+	''' RowCount steps to the last row. Zero or negative indexes stay on the first row. For
+	''' example, with 3 rows, Item(2) makes 2 moves and lands on the third row, and Item(5) makes 2
+	''' moves and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Rewind()
-			For i as Integer = 0 To Me.RowCount - 1
+			For i as Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

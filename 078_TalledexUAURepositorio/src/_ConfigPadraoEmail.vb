@@ -655,16 +655,16 @@ Public MustInherit Class _ConfigPadraoEmail
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. Example: with
     ''' RowCount 5, Index 2 rewinds and calls MoveNext twice, landing on the third row. Index 7
-    ''' (or 5) steps 5 times, leaving the cursor past the last row (EOF). Index 0 or any
-    ''' negative index leaves it on the first row. Cost is linear in Index, since each call
-    ''' starts from the first row.
+    ''' (or 5) steps 4 times, leaving the cursor on the last row. Index 0 or any negative index
+    ''' leaves it on the first row. Cost is linear in Index, since each call starts from the
+    ''' first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An out-of-range index is not an error. It walks the whole set and ends past the last
-        ' row, so callers must check EOF afterwards.
+        ' An out-of-range index is not an error. It walks the whole set and ends on the last
+        ' row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For count As Integer = 0 To Me.RowCount - 1
+            For count As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next count
             Return

@@ -665,12 +665,12 @@ Public MustInherit Class _ConfigPadroesUsuario
 	' so. 
 	Public Sub Item(ByVal Index As Integer)
 		
-    ' Any index at or past RowCount rewinds and then moves RowCount times, which leaves the cursor
-    ' past the last row. An index of zero or less stays on the first row.
+    ' Any index at or past RowCount rewinds and then moves RowCount - 1 times, which leaves the
+    ' cursor on the last row. An index of zero or less stays on the first row.
     If (Index >= RowCount) Then
         Me.Rewind()
 		Dim j As Integer
-		For j = 0 To RowCount - 1
+		For j = 0 To RowCount - 2
 			Me.MoveNext()
 		Next
 

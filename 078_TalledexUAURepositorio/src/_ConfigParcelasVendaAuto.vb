@@ -876,11 +876,11 @@ Public MustInherit Class _ConfigParcelasVendaAuto
 
         Dim vIndex As Integer
 
-        ' An Index at or beyond RowCount moves forward RowCount times from the first row, ending
-        ' one step past the last row.
+        ' An Index at or beyond RowCount moves forward RowCount - 1 times from the first row,
+        ' ending on the last row.
         If Index >= RowCount Then
             Rewind()
-            For vIndex = 0 To RowCount - 1
+            For vIndex = 0 To RowCount - 2
                 MoveNext()
             Next
             Exit Sub

@@ -540,11 +540,11 @@ Public MustInherit Class _ConfigPlanGruposDeObra
 			Dim i As Integer
 
 			' The cursor index is zero-based. With RowCount 3, Index 2 makes two moves and lands
-			' on the third row. Index 3 or more makes three moves from the first row, which goes
-			' past the last row. Index 0 or any negative value stays on the first row.
+			' on the third row. Index 3 or more makes two moves from the first row, which goes
+			' to the last row. Index 0 or any negative value stays on the first row.
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

@@ -428,12 +428,12 @@ Public MustInherit Class _ConfigPrimeiroJurosManutenVendaAuto
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			' Moves are counted from the position Rewind sets. An Index at or above RowCount gives
-			' RowCount calls to MoveNext (RowCount 3, Index 5: three moves). An Index of 0 or less
-			' gives no moves. Any other Index gives Index moves (Index 2: two moves).
+			' RowCount - 1 calls to MoveNext (RowCount 3, Index 5: two moves). An Index of 0 or
+			' less gives no moves. Any other Index gives Index moves (Index 2: two moves).
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
 				Dim i As Integer = 0
-				Do While i <= MyBase.RowCount - 1
+				Do While i <= MyBase.RowCount - 2
 					MyBase.MoveNext()
 					i = i + 1
 				Loop

@@ -508,11 +508,11 @@ Public MustInherit Class _ConfigReconhecimentoJurosObra
 		Public Sub Item(ByVal Index As Integer)
 			Dim i As Integer
 
-			' An Index at or beyond RowCount steps RowCount times, one step past the last row. For
-			' example, with RowCount 3 and Index 5, there are three moves.
+			' An Index at or beyond RowCount steps RowCount - 1 times, to the last row. For
+			' example, with RowCount 3 and Index 5, there are two moves.
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

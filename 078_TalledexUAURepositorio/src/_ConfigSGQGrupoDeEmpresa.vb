@@ -939,12 +939,12 @@ Private Sub CreateParameters(ByVal cmd As UAUADODB.Command)
     ''' <summary>
     ''' This positions the cursor by walking from the first row. Index 2 means two MoveNext
     ''' calls, landing on the third row. A zero or negative index stays on the first row. An
-    ''' index at or beyond RowCount steps RowCount times, past the last row.
+    ''' index at or beyond RowCount steps RowCount - 1 times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            for I As Integer = 0 To (MyBase.RowCount - 1)
+            for I As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
         elseIf Index <= 0 Then

@@ -102,10 +102,10 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' Asking for an index at or past the end rewinds and then steps RowCount times, one step
-        ' more than reaching the last row needs. With 5 rows and an Index of 7, that is 5 MoveNext
-        ' calls, which leaves the cursor past the last row.
-        If Index >= RowCount Then Rewind() : For i As Integer = 0 To RowCount - 1 Step 1 : MoveNext() : Next : Exit Sub
+        ' Asking for an index at or past the end rewinds and then steps RowCount - 1 times. With 5
+        ' rows and an Index of 7, that is 4 MoveNext calls, which leaves the cursor on the last
+        ' row.
+        If Index >= RowCount Then Rewind() : For i As Integer = 0 To RowCount - 2 Step 1 : MoveNext() : Next : Exit Sub
 
         ' Zero and negative indexes both leave the cursor on the first row and raise no error.
         If Index <= 0 Then Rewind() : Exit Sub

@@ -516,7 +516,7 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroPresumido
 		
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext
 			Next 
 		ElseIf Index <= 0 Then

@@ -785,12 +785,12 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroReal
 	''' so the cost grows with the index.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past the row count leaves the cursor past the last row. With RowCount
-		' 3 and Index 5, the cursor is rewound and moved three times, ending at EOF.
+		' An index at or past the row count leaves the cursor on the last row. With RowCount 3
+		' and Index 5, the cursor is rewound and moved twice, ending on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 

@@ -503,13 +503,13 @@ Public MustInherit Class _ConfigSPEDPisCofinsConta
         Dim i As Integer
 
         ' Every branch rewinds first, so the target is reached from the first row and the
-        ' starting position does not matter. An Index at or beyond RowCount moves RowCount
-        ' times, which is one step past the last row. Example: with 5 rows, Index 2 ends on
-        ' the third row and Index 9 ends after the fifth.
+        ' starting position does not matter. An Index at or beyond RowCount moves
+        ' RowCount - 1 times, which reaches the last row. Example: with 5 rows, Index 2
+        ' ends on the third row and Index 9 ends on the fifth.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -754,11 +754,11 @@ Public MustInherit Class _ConfigSeguroAuto
     ''' row before Index. Index 3 makes three moves and lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps RowCount times from the start, which leaves the
-        ' cursor after the last row.
+        ' An index at or past RowCount steps RowCount - 1 times from the start, which leaves
+        ' the cursor on the last row.
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -287,9 +287,9 @@ Public MustInherit Class _ConfigSeguroAutoEscritura
 				Me.Rewind()
 				
 				Dim rew As Integer = 0
-				' Index at or past RowCount makes RowCount moves, leaving the cursor past the last
-				' row. With no rows the loop does not run.
-				For rew = 0 To MyBase.RowCount - 1 Step 1
+				' Index at or past RowCount makes RowCount - 1 moves, leaving the cursor on the
+				' last row. With no rows the loop does not run.
+				For rew = 0 To MyBase.RowCount - 2 Step 1
 					MyBase.MoveNext()
 				Next				
 				

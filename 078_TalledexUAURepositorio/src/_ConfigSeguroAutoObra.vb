@@ -850,12 +850,12 @@ Public MustInherit Class _ConfigSeguroAutoObra
     ''' <summary>
     ''' Moves the cursor to a zero-based row position, clamping out-of-range values. With RowCount
     ''' 3, Index 2 steps forward twice to the third row, Index -1 stays on the first row, and Index
-    ''' 5 steps forward three times from the first row.
+    ''' 5 steps forward twice from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i% = 0 To MyBase.RowCount - 1
+            For i% = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -286,13 +286,13 @@ Public MustInherit Class _ConfigSeguroAutoParc
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward Index times; there is no direct
     ''' seek. An Index of zero or less lands on the first row. With RowCount = 3, Index 2 makes
-    ''' two MoveNext calls and lands on the third row. Index 5 makes three MoveNext calls and
-    ''' ends one step past the last row.
+    ''' two MoveNext calls and lands on the third row. Index 5 makes two MoveNext calls and
+    ''' ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

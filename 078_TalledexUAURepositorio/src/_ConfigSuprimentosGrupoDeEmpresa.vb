@@ -2359,14 +2359,14 @@ End Class
    ''' <summary>
    ''' Moves the cursor to a zero-based row. With RowCount 3: Index 0 or any negative value rewinds
    ''' to the first row. Index 2 rewinds and moves twice, landing on the third row. Index 3 or more
-   ''' moves three times, past the last row to EOF. Every call starts from Rewind, so the cost
-   ''' grows with the index.
+   ''' moves twice, to the last row. Every call starts from Rewind, so the cost grows with the
+   ''' index.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer)
      Dim i As Integer
      If (Index >= MyBase.RowCount) Then
        MyBase.Rewind()
-       For i = 0 To (MyBase.RowCount - 1)
+       For i = 0 To (MyBase.RowCount - 2)
          MyBase.MoveNext()
        Next
      Else

@@ -645,11 +645,12 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
     ''' 2 gives Rewind followed by two MoveNext calls, which lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' If Index is at or past RowCount, the loop steps RowCount times from the first row. With
-        ' 3 rows and Index 5, that is three MoveNext calls, leaving the cursor past the last row.
+        ' If Index is at or past RowCount, the loop steps RowCount - 1 times from the first row.
+        ' With 3 rows and Index 5, that is two MoveNext calls, leaving the cursor on the last
+        ' row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For intI As Integer = 0 To MyBase.RowCount - 1
+            For intI As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -1092,13 +1092,13 @@ Public MustInherit Class _ConfigTributacao
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. Index 2 gives two
     ''' MoveNext calls and lands on the third row. Index zero or below gives the first row. Index at
-    ''' or past RowCount steps RowCount times from the start, which leaves the cursor past the last
-    ''' row. For example, RowCount 3 and Index 5 gives three MoveNext calls.
+    ''' or past RowCount steps RowCount - 1 times from the start, which leaves the cursor on the
+    ''' last row. For example, RowCount 3 and Index 5 gives two MoveNext calls.
     ''' </summary>
     Public Shadows Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -732,14 +732,14 @@ End Class
 
    ''' <summary>
    ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With 5 rows,
-   ''' Index 3 makes three MoveNext calls and lands on the fourth row. Index 5 or more steps past
-   ''' the last row, and Index 0 or below stays on the first row.
+   ''' Index 3 makes three MoveNext calls and lands on the fourth row. Index 5 or more steps to the
+   ''' last row, and Index 0 or below stays on the first row.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer)
        Dim i As Integer
        If Index >= MyBase.RowCount Then
            MyBase.Rewind()
-           For i = 0 To MyBase.RowCount - 1
+           For i = 0 To MyBase.RowCount - 2
                MyBase.MoveNext()
            Next
            Return

@@ -89,16 +89,16 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
 
     ''' <summary>
     ''' Moves the cursor to row Index by rewinding and stepping forward, so the cost grows with
-    ''' Index. An Index at or past RowCount steps exactly RowCount times, and an Index of 0 or
-    ''' below only rewinds. Example: with 5 rows, Item(2) steps twice to the third row, and
-    ''' Item(9) steps 5 times. With no rows, Item(0) only rewinds.
+    ''' Index. An Index at or past RowCount steps exactly RowCount - 1 times, and an Index of 0
+    ''' or below only rewinds. Example: with 5 rows, Item(2) steps twice to the third row, and
+    ''' Item(9) steps 4 times. With no rows, Item(0) only rewinds.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= RowCount Then
             Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
 

@@ -1140,13 +1140,13 @@ Public MustInherit Class _ConfiguracaoArquivo
     ''' Positions the cursor on the row with zero-based Index by starting from the first row
     ''' each time. For Index 2 it rewinds and moves forward twice, landing on the third row.
     ''' Index 0 or below rewinds to the first row. Index at or past RowCount steps forward
-    ''' RowCount times from the first row. Each call costs Index steps, since it always starts
-    ''' over.
+    ''' RowCount - 1 times from the first row. Each call costs Index steps, since it always
+    ''' starts over.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -749,12 +749,12 @@ Public MustInherit Class _ConfiguracaoEmail
 
     Public Sub Item(ByVal Index As Integer)
           Dim contador As Integer
-        ' An Index at or beyond RowCount moves RowCount times from the first row, which leaves the
-        ' cursor past the last row. With RowCount 5, Index 2 gives two moves and lands on the
-        ' third row; Index 7 gives five moves and lands past the end.
+        ' An Index at or beyond RowCount moves RowCount - 1 times from the first row, which leaves
+        ' the cursor on the last row. With RowCount 5, Index 2 gives two moves and lands on the
+        ' third row; Index 7 gives four moves and lands on the last row.
         If ( Index >= Me.RowCount) Then
             Me.Rewind()
-              For contador = 0 To Me.RowCount -1
+              For contador = 0 To Me.RowCount -2
                 Me.MoveNext()
               Next
         ElseIf ( Index <= 0 ) Then

@@ -252,11 +252,11 @@ Public MustInherit Class _ConfiguracaoExtratoCliente
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past the end makes RowCount MoveNext calls from the first row, which
-        ' steps past the last row.
+        ' An index at or past the end makes RowCount - 1 MoveNext calls from the first row,
+        ' which steps to the last row.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

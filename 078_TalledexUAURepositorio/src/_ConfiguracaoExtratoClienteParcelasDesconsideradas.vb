@@ -214,14 +214,14 @@ Public MustInherit Class _ConfiguracaoExtratoClienteParcelasDesconsideradas
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost
     ''' grows with Index. With RowCount 5, Index 2 takes two MoveNext calls and lands on the
-    ''' third row. Index 7 takes five calls and ends past the last row (EOF). A negative index
-    ''' leaves the cursor on the first row.
+    ''' third row. Index 7 takes four calls and ends on the last row. A negative index leaves
+    ''' the cursor on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Dim i As Integer
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -492,17 +492,17 @@ Public MustInherit Class _ConsultaGeral
     End Function
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
-    ''' grows with Index. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps RowCount
-    ''' times and ends one past the last row.
+    ''' grows with Index. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps
+    ''' RowCount - 1 times and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         Dim i As Integer
         ' With RowCount 5, Index 2 rewinds and makes two moves to the third row. Index 9 makes
-        ' five moves, ending past row 4.
+        ' four moves, ending on row 4.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

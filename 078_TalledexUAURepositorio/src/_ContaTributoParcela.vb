@@ -2290,7 +2290,7 @@ Public MustInherit Class _ContaTributoParcela
 
 	''' <summary>
 	''' Positions the cursor by stepping forward from the first row, so the cost grows with Index.
-	''' An Index at or past RowCount steps RowCount times, which leaves the cursor after the last
+	''' An Index at or past RowCount steps RowCount - 1 times, which leaves the cursor on the last
 	''' row. An Index of 0 or below stays on the first row. Example: with RowCount 3 and Index 2,
 	''' the cursor rewinds and moves twice, ending on the third row.
 	''' </summary>
@@ -2298,7 +2298,7 @@ Public MustInherit Class _ContaTributoParcela
 	
        	If Index >= Me.RowCount Then
             Me.Rewind
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

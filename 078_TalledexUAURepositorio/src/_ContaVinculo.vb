@@ -1236,13 +1236,13 @@ Inherits SqlClientEntity
 
     ''' <summary>
     ''' Positions the cursor on the row at Index, counting from 0. An Index below 1 rewinds to the
-    ''' first row. An Index at or past RowCount walks past the last row, so the view ends at EOF.
+    ''' first row. An Index at or past RowCount walks to the last row.
     ''' For example, Index 2 rewinds and then moves twice, which lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

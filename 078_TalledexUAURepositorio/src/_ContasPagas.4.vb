@@ -291,14 +291,14 @@ Partial Public MustInherit Class _ContasPagas
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward, so
     ''' each call costs Index moves. For example, Index 2 gives two MoveNext calls and lands on
     ''' the third row. Zero or negative clamps to the first row. Index at or past RowCount steps
-    ''' RowCount times, ending past the last row.
+    ''' RowCount - 1 times, ending on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' With RowCount 3 and Index 5, this branch makes three MoveNext calls from the first
-        ' row, leaving the cursor beyond the last loaded row rather than on it.
+        ' With RowCount 3 and Index 5, this branch makes two MoveNext calls from the first
+        ' row, leaving the cursor on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

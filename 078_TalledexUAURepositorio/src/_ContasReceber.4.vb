@@ -288,11 +288,10 @@ Partial Public MustInherit Class _ContasReceber
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		
-		' An index at or beyond RowCount moves one step past the last row rather than stopping on
-		' it.
+		' An index at or beyond RowCount moves to the last row.
 		If Index >= Me.RowCount Then
             Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				MoveNext()
 			Next
 			Exit Sub

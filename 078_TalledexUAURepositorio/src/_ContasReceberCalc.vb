@@ -2612,16 +2612,15 @@ Public MustInherit Class _ContasReceberCalc
 	''' <summary>
 	''' Index is zero-based. Rewind puts the cursor on the first row, and each MoveNext advances
 	''' one row. With RowCount 5, Item(2) lands on the third row. Item(5) or any higher value
-	''' moves five times and leaves the cursor past the last row. Zero or a negative value stays
+	''' moves four times and leaves the cursor on the last row. Zero or a negative value stays
 	''' on the first row.
 	''' </summary>
 	Public Sub Item(ByVal [Index] As Integer)
 
 		If [Index] >= MyBase.RowCount  Then
 			MyBase.Rewind()
-			' The loop runs RowCount times, one step more than needed to reach the last row,
-			' so the cursor ends past it.
-			For z = 0 To MyBase.RowCount - 1
+			' The loop runs RowCount - 1 times, so the cursor ends on the last row.
+			For z = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()  	
 			Next
 		ElseIf [Index] <= 0 then

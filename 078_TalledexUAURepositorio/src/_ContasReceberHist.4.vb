@@ -382,12 +382,12 @@ Partial Public MustInherit Class _ContasReceberHist
     ''' </summary>
     ''' <param name="Index">Indice da linha</param>
     Public Sub Item(Index As Integer)
-        ' An index at or past the end makes RowCount MoveNext calls, which moves the cursor
-        ' one step beyond the last row. For example, with RowCount 3 and Index 5 it makes
-        ' three calls.
+        ' An index at or past the end makes RowCount - 1 MoveNext calls, which moves the
+        ' cursor to the last row. For example, with RowCount 3 and Index 5 it makes two
+        ' calls.
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

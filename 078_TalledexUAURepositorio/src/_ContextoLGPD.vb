@@ -592,13 +592,13 @@ Public MustInherit Class _ContextoLGPD
     ''' Positions the cursor by rewinding and then stepping forward Index times, so Index is
     ''' zero-based. For example, Item(2) rewinds and calls MoveNext twice. Zero or a negative
     ''' Index leaves the cursor on the first row. An Index at or beyond RowCount steps forward
-    ''' RowCount times from the first row.
+    ''' RowCount - 1 times from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= RowCount Then
             MyBase.Rewind()
-            For lx As Integer = 0 To RowCount - 1
+            For lx As Integer = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

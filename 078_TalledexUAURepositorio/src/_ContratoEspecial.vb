@@ -573,14 +573,14 @@ Public MustInherit Class _ContratoEspecial
 	''' <summary>
 	''' Index is zero-based and clamped. Example with RowCount = 3: Index 2 takes two MoveNext calls
 	''' from the first row and lands on the third row. Index 0 or a negative value lands on the
-	''' first row. Index 3 or more takes three MoveNext calls, one step past the last row.
+	''' first row. Index 3 or more takes two MoveNext calls, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

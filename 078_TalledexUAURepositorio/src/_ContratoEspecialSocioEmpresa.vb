@@ -1090,16 +1090,16 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost
     ''' grows with Index. With 5 rows, Item(2) rewinds and calls MoveNext twice to reach the
-    ''' third row. Item(7) calls MoveNext 5 times, leaving the cursor past the last row. Zero or
-    ''' a negative index leaves it on the first row.
+    ''' third row. Item(7) calls MoveNext 4 times, leaving the cursor on the last row. Zero or a
+    ''' negative index leaves it on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past the row count is not rejected. It steps once per loaded row,
-        ' which leaves the cursor after the last row.
+        ' An index at or past the row count is not rejected. It steps once per loaded row
+        ' after the first, which leaves the cursor on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
         Else

@@ -475,14 +475,13 @@ End Function
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so the cost
 ''' grows with Index. With RowCount 5, Index 2 ends on the third row. Index 0 or any negative Index
-''' stays on the first row. Index 5 or more takes exactly five steps and ends one past the last row,
-''' not on it.
+''' stays on the first row. Index 5 or more takes exactly four steps and ends on the last row.
 ''' </summary>
 Public Sub Item(Index as Integer)
 	If Index >= Me.RowCount Then
         Me.Rewind()
         Dim i As Integer
-    For i = 0 To Me.RowCount -1
+    For i = 0 To Me.RowCount -2
         Me.MoveNext()
     Next
     Else

@@ -1522,12 +1522,12 @@ Public MustInherit Class _ContratoPl
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' Any Index at or past RowCount moves forward once per row from the rewound position,
-        ' which leaves the cursor past the last row. For example, with RowCount = 3 and Index
-        ' = 5, there are three MoveNext calls.
+        ' Any Index at or past RowCount moves forward once per row after the first from the
+        ' rewound position, which leaves the cursor on the last row. For example, with
+        ' RowCount = 3 and Index = 5, there are two MoveNext calls.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For z As Integer = 0 To MyBase.RowCount - 1
+            For z As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -499,13 +499,13 @@ Public MustInherit Class _ContratoPlHist
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so each call
     ''' costs up to Index steps. Example with RowCount = 5: Index 3 rewinds and steps three
     ''' times to the fourth row. Index 0 or any negative value stays on the first row. Index 5
-    ''' or more steps five times, past the last row.
+    ''' or more steps four times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

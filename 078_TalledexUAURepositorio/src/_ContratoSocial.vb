@@ -1232,12 +1232,12 @@ Public MustInherit Class _ContratoSocial
 	End Function
 
 	Public Sub Item(Index As Integer)
-		' An Index at or past RowCount moves RowCount times and ends past the last row. With
-		' RowCount 3 and Index 5, that is three MoveNext calls, ending at EOF. An Index of 0 or
-		' less stays on the first row.
+		' An Index at or past RowCount moves RowCount - 1 times and ends on the last row. With
+		' RowCount 3 and Index 5, that is two MoveNext calls, ending on the last row. An Index
+		' of 0 or less stays on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1 Step +1
+			For i As Integer = 0 To Me.RowCount - 2 Step +1
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -956,11 +956,11 @@ Public MustInherit Class _ContratoSocialHistorico
 #Region "Busisness Extension"
     Public Sub Item(ByVal Index As Integer)
 
-        ' If Index is RowCount or more, the cursor moves RowCount times from the first row and
-        ' ends past the last row. With 3 rows and Index 5, that is three MoveNext calls.
+        ' If Index is RowCount or more, the cursor moves RowCount - 1 times from the first row
+        ' and ends on the last row. With 3 rows and Index 5, that is two MoveNext calls.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

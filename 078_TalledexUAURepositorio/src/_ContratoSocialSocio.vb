@@ -1380,15 +1380,15 @@ Public MustInherit Class _ContratoSocialSocio
     ''' <summary>
     ''' Moves the cursor to a zero-based row position and clamps out-of-range values instead of
     ''' failing. With RowCount 5, Index 0 or -3 stays on the first row. Index 2 moves twice and
-    ''' lands on the third row. Index 5 or 9 moves five times from the first row and ends one
-    ''' step past the last row.
+    ''' lands on the third row. Index 5 or 9 moves four times from the first row and ends on
+    ''' the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' The upper bound is checked first. With no rows loaded, any Index ends in a plain
         ' Rewind, because the loop below then runs zero times.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1991,13 +1991,13 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount moves the cursor past the last row. For example, with
-        ' RowCount = 3 and Index = 5, there is one Rewind followed by three MoveNext calls.
+        ' An index at or past RowCount moves the cursor to the last row. For example, with
+        ' RowCount = 3 and Index = 5, there is one Rewind followed by two MoveNext calls.
         ' With RowCount = 0 and Index = 0, this branch runs and the loop body never executes.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1806,12 +1806,12 @@ End Class
 ''' <param name="Index">The new position of the cursor.</param>
 Public Sub Item(ByVal Index As Integer)
 	Dim i As Integer		
-	' An index at or past the end moves forward from the first row RowCount times, which
-	' leaves the cursor past the last row. For example, with RowCount 3 and Index 5, three
-	' moves are made. With no rows, Index 0 takes this branch and only rewinds.
+	' An index at or past the end moves forward from the first row RowCount - 1 times,
+	' which leaves the cursor on the last row. For example, with RowCount 3 and Index 5,
+	' two moves are made. With no rows, Index 0 takes this branch and only rewinds.
 	If Index >= MyBase.RowCount Then
 		MyBase.Rewind() 
-		For i = 0 To MyBase.RowCount - 1
+		For i = 0 To MyBase.RowCount - 2
 			MyBase.MoveNext() ' MoveTo
 		Next
 	ElseIf Index <= 0 Then

@@ -87,14 +87,14 @@ Partial Public MustInherit Class _ContratoVenda
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 0
-    ''' or below lands on the first row. Index at or above RowCount steps RowCount times, one
-    ''' step past the last row. For example, with RowCount 5 and Index 7 there are five MoveNext
-    ''' calls from row 0, ending beyond row 4.
+    ''' or below lands on the first row. Index at or above RowCount steps RowCount - 1 times, to
+    ''' the last row. For example, with RowCount 5 and Index 7 there are four MoveNext calls
+    ''' from row 0, ending on row 4.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

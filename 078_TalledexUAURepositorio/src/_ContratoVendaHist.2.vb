@@ -574,7 +574,7 @@ Partial Public MustInherit Class _ContratoVendaHist
 		'está passando um índice que é maior do que a quantidade de registros
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For lIndex As Integer = 0 To Me.RowCount - 1 Step 1
+			For lIndex As Integer = 0 To Me.RowCount - 2 Step 1
 				Me.MoveNext()
 			Next
 			Return

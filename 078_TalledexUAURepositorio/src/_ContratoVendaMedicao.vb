@@ -939,13 +939,13 @@ Public MustInherit Class _ContratoVendaMedicao
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
-        ' An Index at or past RowCount makes RowCount MoveNext calls from the rewound start.
-        ' For example, RowCount 3 with Index 7 makes 3 calls, which leaves the cursor after
-        ' the last row rather than on it. With no rows the loop does not run at all.
+        ' An Index at or past RowCount makes RowCount - 1 MoveNext calls from the rewound
+        ' start. For example, RowCount 3 with Index 7 makes 2 calls, which leaves the cursor
+        ' on the last row. With no rows the loop does not run at all.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Int32
-            While i <= Me.RowCount - 1
+            While i <= Me.RowCount - 2
                 Me.MoveNext()
                 i = i + 1
             End While

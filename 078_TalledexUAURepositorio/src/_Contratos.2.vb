@@ -616,11 +616,11 @@ Partial Public MustInherit Class _Contratos
     ''' Index 2 rewinds and then calls MoveNext twice.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or beyond RowCount calls MoveNext RowCount times, one step more than
-        ' reaching the last row. For example, with RowCount 3, Index 5 makes three moves.
+        ' An index at or beyond RowCount calls MoveNext RowCount - 1 times. For example,
+        ' with RowCount 3, Index 5 makes two moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

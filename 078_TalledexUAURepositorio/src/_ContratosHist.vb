@@ -3263,13 +3263,13 @@ Public MustInherit Class _ContratosHist
     ''' </summary>
     Public Sub Item(Index As Integer)
 
-        ' An Index at or past RowCount steps past every row. With RowCount 5, five MoveNext calls
-        ' from the first row leave the cursor after the last row.
+        ' An Index at or past RowCount steps to the last row. With RowCount 5, four MoveNext
+        ' calls from the first row leave the cursor on the last row.
         If (Index >= Me.RowCount) Then
 
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

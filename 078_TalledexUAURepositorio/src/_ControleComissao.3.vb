@@ -65,9 +65,9 @@ Partial Public MustInherit Class _ControleComissao
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
 	''' cost grows with Index. Any Index of zero or below lands on the first row. An Index of
-	''' RowCount or more steps past the last row and leaves the cursor at EOF. Example: with 3
-	''' rows, Item(1) makes one MoveNext and stops on the second row, while Item(7) makes three
-	''' and ends at EOF. With no rows at all, only the rewind runs.
+	''' RowCount or more steps to the last row. Example: with 3 rows, Item(1) makes one
+	''' MoveNext and stops on the second row, while Item(7) makes two and ends on the last row.
+	''' With no rows at all, only the rewind runs.
 	''' </summary>
 	Sub Item(ByVal Index As Integer)
 
@@ -75,7 +75,7 @@ Partial Public MustInherit Class _ControleComissao
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For intIndex = 0 To Me.RowCount - 1
+			For intIndex = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

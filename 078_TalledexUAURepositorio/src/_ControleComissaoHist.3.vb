@@ -150,13 +150,12 @@ Partial Public MustInherit Class _ControleComissaoHist
     ''' 2 takes two moves and lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount makes RowCount moves, one more than reaching the last row
-        ' needs, so the cursor ends one step past the last row. With three rows, Index 7 moves
-        ' three times.
+        ' An Index at or beyond RowCount makes RowCount - 1 moves, so the cursor ends on the last
+        ' row. With three rows, Index 7 moves twice.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

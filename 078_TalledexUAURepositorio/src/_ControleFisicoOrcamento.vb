@@ -527,7 +527,7 @@ Protected Overrides Function GetInsertCommand() As Command
 	''' <summary>
 	''' Positions the recordset by counting moves from the first row. Index 2 on 5 rows rewinds and
 	''' moves twice, landing on the third row. Index 0 or below stays on the first row. Index 5 or
-	''' above moves 5 times, past the last row.
+	''' above moves 4 times, to the last row.
 	''' </summary>
 	Public Shadows Sub Item(Index As Integer)
 		
@@ -535,7 +535,7 @@ Protected Overrides Function GetInsertCommand() As Command
 
 		If(Index >= Me.RowCount) Then
 			MyBase.Rewind      
-			 for i=0 to Me.RowCount - 1          
+			 for i=0 to Me.RowCount - 2          
 			   MyBase.MoveNext()
 			 Next
 		ElseIf(Index <= 0) Then

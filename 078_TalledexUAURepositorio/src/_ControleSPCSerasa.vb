@@ -596,17 +596,16 @@ Public MustInherit Class _ControleSPCSerasa
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each
     ''' call costs Index moves. Index 3 ends on the fourth row. Index 0 or any negative value
-    ''' ends on the first row. Index equal to or above RowCount steps RowCount times and ends
-    ''' past the last row.
+    ''' ends on the first row. Index equal to or above RowCount steps RowCount - 1 times and
+    ''' ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' Stepping RowCount times from the first row leaves the cursor past the end, not on
-        ' the last row.
+        ' Stepping RowCount - 1 times from the first row leaves the cursor on the last row.
         If (Index >= Me.RowCount) Then
             Dim idx As Integer
             Me.Rewind()
 
-            For idx = 0 To Me.RowCount - 1
+            For idx = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

@@ -410,16 +410,16 @@ Public MustInherit Class _ControleValorLimitePlanejado
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so each call
     ''' costs Index MoveNext calls. With RowCount 3, Index 2 lands on the third row, Index 0 or
-    ''' any negative value stays on the first row, and Index 5 steps 3 times and ends past the
+    ''' any negative value stays on the first row, and Index 5 steps 2 times and ends on the
     ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            ' Stepping RowCount times from the first row leaves the cursor past the end, so an
-            ' index that is too large is not clamped to the last row.
-            For i = 0 To Me.RowCount - 1
+            ' Stepping RowCount - 1 times from the first row leaves the cursor on the last
+            ' row, so an index that is too large is clamped to the last row.
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

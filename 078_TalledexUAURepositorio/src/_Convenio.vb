@@ -1676,13 +1676,13 @@ MustInherit Public Class _Convenio
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row. Index 0 or below stays
     ''' on the first row. Index 2 makes two moves and lands on the third row. An index of RowCount
-    ''' or more makes RowCount moves, which runs past the last row.
+    ''' or more makes RowCount - 1 moves, which runs to the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Elseif Index <= 0 Then

@@ -871,15 +871,15 @@ Public MustInherit Class _ConversaoUnid
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. With
     ''' 10 rows, Index 3 gives three MoveNext calls and lands on the fourth row. Index &lt;= 0
-    ''' lands on the first row. Index &gt;= RowCount steps RowCount times, ending after the last
-    ''' row.
+    ''' lands on the first row. Index &gt;= RowCount steps RowCount - 1 times, ending on the
+    ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

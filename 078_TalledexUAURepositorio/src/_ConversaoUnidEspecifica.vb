@@ -649,11 +649,11 @@ Public MustInherit Class _ConversaoUnidEspecifica
 	End Function
 
 		Public Sub Item(ByVal Index As Integer)
-			' An index at or beyond RowCount moves RowCount times from the start, leaving the
-			' cursor past the last row. An index of zero or below stays on the first row.
+			' An index at or beyond RowCount moves RowCount - 1 times from the start, leaving
+			' the cursor on the last row. An index of zero or below stays on the first row.
 			If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-				For i As Integer = 0 To MyBase.RowCount - 1
+				For i As Integer = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			Else

@@ -318,15 +318,15 @@ Public MustInherit Class _CoordenadasTerreno
     ''' <summary>
     ''' Positions the cursor by zero-based index, always starting from the first row. Index 2
     ''' calls MoveNext twice, giving the third row. An index of zero or less gives the first
-    ''' row. An index at or past RowCount makes RowCount moves, which leaves the cursor after
-    ''' the last row.
+    ''' row. An index at or past RowCount makes RowCount - 1 moves, which leaves the cursor
+    ''' on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

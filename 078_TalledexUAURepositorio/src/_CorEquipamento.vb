@@ -530,16 +530,16 @@ Public MustInherit Class _CorEquipamento : Inherits SqlClientEntity
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward Index times. For example, with
-    ''' RowCount 3, Item(2) makes two MoveNext calls and lands on the third row. Item(5) makes three
-    ''' calls and leaves the cursor past the last row (EOF). Any Index of zero or less stays on the
-    ''' first row.
+    ''' RowCount 3, Item(2) makes two MoveNext calls and lands on the third row. Item(5) makes two
+    ''' calls and leaves the cursor on the last row. Any Index of zero or less stays on the first
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

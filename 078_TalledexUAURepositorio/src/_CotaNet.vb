@@ -1263,8 +1263,8 @@ Public MustInherit Class _CotaNet
 #Region "Properties"
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index of
-    ''' 0 or below stays on the first row. An Index at or beyond RowCount steps RowCount times,
-    ''' which ends past the last row: for three rows and Index 5, MoveNext runs three times.
+    ''' 0 or below stays on the first row. An Index at or beyond RowCount steps RowCount - 1 times,
+    ''' which ends on the last row: for three rows and Index 5, MoveNext runs twice.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -1274,7 +1274,7 @@ Public MustInherit Class _CotaNet
 
             Dim i As Integer
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
 

@@ -1756,12 +1756,12 @@ Public MustInherit Class _Cotacao
         Dim i As Int32
 
         ' An Index at or past RowCount does not raise an error. The cursor is rewound and
-        ' moved RowCount times, which takes it past the last row. For RowCount = 5 and Index =
-        ' 9 there are five moves.
+        ' moved RowCount - 1 times, which takes it to the last row. For RowCount = 5 and Index
+        ' = 9 there are four moves.
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next i
             Exit Sub

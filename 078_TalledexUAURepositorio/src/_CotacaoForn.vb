@@ -622,7 +622,7 @@ Public MustInherit Class _CotacaoForn
 
             Dim i As Integer
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

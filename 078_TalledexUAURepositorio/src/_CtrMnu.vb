@@ -504,14 +504,14 @@ Public MustInherit Class _CtrMnu
 	''' <summary>
 	''' Moves the cursor to the row at zero-based Index by rewinding and stepping forward. Index 2
 	''' takes two MoveNext calls and lands on the third row. Index 0 or below stays on the first
-	''' row. Index equal to or above RowCount steps past the last row.
+	''' row. Index equal to or above RowCount steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -695,13 +695,13 @@ Public MustInherit Class _CurvaABC
     ''' <summary>
     ''' Index is zero-based, counting MoveNext calls from the first row. With RowCount 5 and
     ''' Index 2, the cursor ends on the third row. Zero or a negative Index stays on the first
-    ''' row. Index 5 or more moves RowCount times, past the last row.
+    ''' row. Index 5 or more moves RowCount - 1 times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -358,15 +358,15 @@ Public MustInherit Class _CustaProprietarioCustaImovel
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index
     ''' 3 rewinds and then calls MoveNext three times, ending on the fourth row. Index 0 or a
-    ''' negative index leaves the first row current. An Index of RowCount or more steps RowCount
-    ''' times, which ends past the last row.
+    ''' negative index leaves the first row current. An Index of RowCount or more steps
+    ''' RowCount - 1 times, which ends on the last row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1 Step 1
+            For i As Integer = 0 To MyBase.RowCount - 2 Step 1
                 Me.MoveNext()
             Next
         Else

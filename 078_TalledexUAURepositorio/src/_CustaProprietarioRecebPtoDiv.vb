@@ -646,13 +646,13 @@ Public MustInherit Class _CustaProprietarioRecebPtoDiv
        ''' This positions the cursor by rewinding and stepping forward, zero-based, and returns
        ''' nothing. With five rows, Index 2 means Rewind and then two MoveNext calls, landing on
        ''' the third row. Index 0 or a negative Index stays on the first row. An Index equal to or
-       ''' above RowCount steps RowCount times: 5 rows and Index 7 give five moves, which leave the
-       ''' cursor past the last row. The cost grows linearly with Index.
+       ''' above RowCount steps RowCount - 1 times: 5 rows and Index 7 give four moves, which leave
+       ''' the cursor on the last row. The cost grows linearly with Index.
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)
            If Index >= Me.RowCount Then
                Me.Rewind()
-               For i As Integer = 0 To Me.RowCount - 1
+               For i As Integer = 0 To Me.RowCount - 2
                    Me.MoveNext()
                Next
            Else

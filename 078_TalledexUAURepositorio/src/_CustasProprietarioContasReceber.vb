@@ -1670,11 +1670,11 @@ Public MustInherit Class _CustasProprietarioContasReceber
 	''' and steps forward, so the cost grows with Index.
 	''' </summary>
 	Public Shadows Sub Item(Index As Integer)
-		' An Index past the end leaves the cursor after the last row. With 5 rows, Index 7 rewinds
-		' and makes 5 moves, ending at EOF.
+		' An Index past the end leaves the cursor on the last row. With 5 rows, Index 7 rewinds
+		' and makes 4 moves, ending on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -1795,16 +1795,16 @@ Public MustInherit Class _CustasProprietarioDesconto
     	''' </summary>
     	Public Sub Item(ByVal Index As Integer)
 			
-    	    ' When Index is at or beyond RowCount, exactly RowCount moves are made from the first
-    	    ' row. With three rows, Item(5) makes three moves and leaves the cursor past the last
-    	    ' row.
+    	    ' When Index is at or beyond RowCount, exactly RowCount - 1 moves are made from the
+    	    ' first row. With three rows, Item(5) makes two moves and leaves the cursor on the
+    	    ' last row.
     	    If (Index >= MyBase.RowCount) Then
             
                 Dim j As Integer
             
                 MyBase.Rewind()
                 
-                For j = 0 To MyBase.RowCount - 1
+                For j = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
     	        Return 

@@ -2206,9 +2206,9 @@ Public MustInherit Class _CustasProprietarioDivisao
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index. It always rewinds and then steps forward,
     ''' so each call costs Index moves, however close the current row already is. An Index of 0
-    ''' or below lands on the first row. An Index equal to or above RowCount ends one step past
-    ''' the last row. With RowCount = 5, Item(3) rewinds and moves 3 times to the fourth row,
-    ''' and Item(7) moves 5 times, ending past row five.
+    ''' or below lands on the first row. An Index equal to or above RowCount ends on the last
+    ''' row. With RowCount = 5, Item(3) rewinds and moves 3 times to the fourth row, and
+    ''' Item(7) moves 4 times, ending on row five.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         
@@ -2216,10 +2216,10 @@ Public MustInherit Class _CustasProprietarioDivisao
             
             Me.Rewind()
             
-            ' Runs RowCount times, not Index times, so an out-of-range index never moves
-            ' further than one past the last row. With no rows loaded the loop body never
+            ' Runs RowCount - 1 times, not Index times, so an out-of-range index never
+            ' moves further than the last row. With no rows loaded the loop body never
             ' runs.
-            For inc As Integer = 0 To (Me.RowCount - 1)
+            For inc As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
             

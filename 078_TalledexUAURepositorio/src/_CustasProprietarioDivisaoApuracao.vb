@@ -531,14 +531,14 @@ Partial Public MustInherit Class _CustasProprietarioDivisaoApuracao
 	''' <summary>
 	''' Positions the cursor by a zero-based index by rewinding and stepping forward, so the cost
 	''' grows with Index. An Index of 0 or less gives the first row. An Index of RowCount or more
-	''' steps RowCount times and ends past the last row; for example, RowCount 3 and Index 5 make
-	''' three moves.
+	''' steps RowCount - 1 times and ends on the last row; for example, RowCount 3 and Index 5
+	''' make two moves.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 		Dim i as Integer
 		If Index >= Me.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

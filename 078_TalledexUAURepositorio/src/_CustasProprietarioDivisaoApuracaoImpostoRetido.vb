@@ -1200,17 +1200,16 @@ Public MustInherit Class _CustasProprietarioDivisaoApuracaoImpostoRetido
 	
 	''' <summary>
 	''' Positions the cursor on the row at the zero-based Index. An Index at or past RowCount
-	''' rewinds and then moves RowCount times, which leaves the cursor after the last row rather
-	''' than on it. An Index of zero or below stays on the first row. For example, with 5 rows,
-	''' Index 2 makes two moves and lands on the third row, and Index 7 makes five moves and ends
-	''' after the fifth.
+	''' rewinds and then moves RowCount - 1 times, which leaves the cursor on the last row. An
+	''' Index of zero or below stays on the first row. For example, with 5 rows, Index 2 makes
+	''' two moves and lands on the third row, and Index 7 makes four moves and ends on the fifth.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If (Index >= MyBase.RowCount) Then
             Me.Rewind()
             Dim i As Integer
 			
-			For i = 0 To MyBase.RowCount-1			
+			For i = 0 To MyBase.RowCount-2			
 				Me.MoveNext()							
 			Next i
 		ElseIf (Index <= 0) Then

@@ -626,11 +626,11 @@ Partial Public MustInherit Class _CustasProprietarioRetencao
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
-		' An index at or past RowCount calls MoveNext RowCount times from the first row, one step
-		' beyond the last row.
+		' An index at or past RowCount calls MoveNext RowCount - 1 times from the first row, to
+		' the last row.
 		If  Index >= Me.RowCount Then
 			Me.Rewind
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next
 	

@@ -1266,10 +1266,10 @@ Public MustInherit Class _CustasTipo
     Public Sub Item(ByVal Index As Integer)
         Dim intIndex As Integer
 
-        ' With 3 rows and Index 5, this branch runs MoveNext three times after Rewind.
+        ' With 3 rows and Index 5, this branch runs MoveNext twice after Rewind.
         If Index >= RowCount Then
             Rewind()
-            For intIndex = 0 To RowCount -1
+            For intIndex = 0 To RowCount -2
                 MoveNext()
             Next
             Return

@@ -1052,15 +1052,15 @@ End Class
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward Index times, so the cost grows with
 	''' Index. An Index of 0 or less lands on the first row. An Index of RowCount or more steps
-	''' RowCount times and ends one step past the last row. Example: with 3 rows, Item(2) moves
-	''' twice to the third row, and Item(5) moves three times.
+	''' RowCount - 1 times and ends on the last row. Example: with 3 rows, Item(2) moves twice to
+	''' the third row, and Item(5) moves twice.
 	''' </summary>
 	Public Sub Item( ByVal Index As Integer)
 
 		If Index >= MyBase.RowCount Then
 			
 			MyBase.Rewind()
-			For i As Integer = 0 To 	RowCount - 1
+			For i As Integer = 0 To 	RowCount - 2
 				MyBase.MoveNext()
 			Next
 	

@@ -1902,18 +1902,17 @@ Public MustInherit Class _DadosProcIntegracao
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or past RowCount is clamped. The cursor is moved once per row, so it
-        ' ends past the last row. For example, RowCount 5 and Index 9 give five MoveNext calls
-        ' and leave the cursor at EOF. On an empty set RowCount is 0, so any Index lands here
-        ' and only Rewind runs.
+        ' An Index at or past RowCount is clamped. The cursor is moved once per row after the
+        ' first, so it ends on the last row. For example, RowCount 5 and Index 9 give four
+        ' MoveNext calls and leave the cursor on the last row. On an empty set RowCount is 0,
+        ' so any Index lands here and only Rewind runs.
         If Index >= Me.RowCount Then
             Dim i As Integer
 
             Me.Rewind()
 
-            ' The bound is RowCount - 1, so the loop makes exactly RowCount moves. One fewer
-            ' would stop on the last row instead of past it.
-            For i = 0 To Me.RowCount - 1
+            ' The bound is RowCount - 2, so the loop makes exactly RowCount - 1 moves.
+            For i = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

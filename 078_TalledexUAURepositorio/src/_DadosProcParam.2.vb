@@ -174,12 +174,12 @@ Partial Public MustInherit Class _DadosProcParam
 	''' Método de reposicionar as linhas da propriedade.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past the end rewinds and then makes RowCount moves, which leaves the
-		' cursor after the last row rather than on it. With 5 rows, Item(9) makes 5 moves.
+		' An index at or past the end rewinds and then makes RowCount - 1 moves, which leaves
+		' the cursor on the last row. With 5 rows, Item(9) makes 4 moves.
 		If Index >= Me.RowCount Then
 			Dim i As Integer
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -2159,11 +2159,11 @@ Public MustInherit Class _Dados_Proc
   ''' </summary>
   Public Sub Item(Index As Integer)
 		Dim i As Integer
-		' An index at or past RowCount rewinds and then moves RowCount times, one step beyond the
-		' last row. With 5 rows, an index of 9 makes 5 moves.
+		' An index at or past RowCount rewinds and then moves RowCount - 1 times, to the last
+		' row. With 5 rows, an index of 9 makes 4 moves.
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind()	
-	      For i = 0 To (MyBase.RowCount - 1)
+	      For i = 0 To (MyBase.RowCount - 2)
     	      MyBase.MoveNext()
 		  Next i
 		  Exit Sub

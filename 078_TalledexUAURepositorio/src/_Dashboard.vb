@@ -453,14 +453,14 @@ Public MustInherit Class _Dashboard
 
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Zero or a
-    ''' negative Index lands on the first row. An Index at or beyond RowCount steps RowCount times,
-    ''' which ends past the last row. Example: with RowCount 5, Index 2 makes two MoveNext calls and
-    ''' stops on the third row, while Index 7 makes five calls and stops past the end.
+    ''' negative Index lands on the first row. An Index at or beyond RowCount steps RowCount - 1
+    ''' times, which ends on the last row. Example: with RowCount 5, Index 2 makes two MoveNext
+    ''' calls and stops on the third row, while Index 7 makes four calls and stops on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)        
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i as Int32 = 0 To (Me.RowCount - 1)
+            For i as Int32 = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
         Else

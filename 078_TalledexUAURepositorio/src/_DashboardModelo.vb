@@ -500,7 +500,7 @@ Public MustInherit Class _DashboardModelo
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

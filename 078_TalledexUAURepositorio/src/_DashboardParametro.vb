@@ -323,12 +323,12 @@ Public MustInherit Class _DashboardParametro
 	''' <summary>
 	''' Positions the recordset by zero-based row index. For example, Index 2 rewinds and moves
 	''' twice, landing on the third row. Index 0 or below goes to the first row. An index at or past
-	''' RowCount moves past the last row, leaving the view at EOF.
+	''' RowCount moves to the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If (index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -242,14 +242,14 @@ For Each p In cmdInsert.Parameters
     ''' <summary>
     ''' Moves the cursor to a zero-based row. Example: with 10 rows, Index 3 rewinds and steps 3
     ''' times to reach the fourth row. Index &lt;= 0 stays on the first row. Index &gt;=
-    ''' RowCount steps RowCount times, past the last row. With 0 rows and Index 0 the first
+    ''' RowCount steps RowCount - 1 times, to the last row. With 0 rows and Index 0 the first
     ''' branch runs with an empty loop.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

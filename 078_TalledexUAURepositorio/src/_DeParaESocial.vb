@@ -816,8 +816,8 @@ Public Sub Item(Index as Integer)
 
 	If Index >= Me.RowCount Then ' item fora do range. Replica o VB6		
 	    Me.Rewind()
-		' Moving RowCount times from the first row leaves the cursor past the last row.
-		For I = 0 To Me.RowCount - 1
+		' Moving RowCount - 1 times from the first row leaves the cursor on the last row.
+		For I = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 	Else	

@@ -234,14 +234,14 @@ Public MustInherit Class _DeParaEstrutura
 	
 	''' <summary>
 	''' Moves the cursor to row Index, counting from 0. Index &lt;= 0 rewinds to the first row.
-	''' Index &gt;= RowCount moves past the last row. For example, Index 2 rewinds and then
-	''' calls MoveNext twice, landing on the third row.
+	''' Index &gt;= RowCount moves to the last row. For example, Index 2 rewinds and then calls
+	''' MoveNext twice, landing on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i as Integer = 0 To MyBase.RowCount - 1
+			For i as Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

@@ -270,8 +270,8 @@ Inherits SqlClientEntity
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward. Index 2 gives two MoveNext calls and
     ''' lands on the third row. An Index of 0 or less stays on the first row. An Index of
-    ''' RowCount or more steps RowCount times, which is past the last row. The cost grows with
-    ''' Index.
+    ''' RowCount or more steps RowCount - 1 times, which reaches the last row. The cost grows
+    ''' with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
@@ -279,8 +279,8 @@ Inherits SqlClientEntity
 
         If Index >= MyBase.RowCount Then
             Rewind()
-            ' The loop runs from 0 to RowCount - 1, so it makes exactly RowCount moves.
-            j = MyBase.RowCount - 1
+            ' The loop runs from 0 to RowCount - 2, so it makes exactly RowCount - 1 moves.
+            j = MyBase.RowCount - 2
             i = 0
             While i <= j
                 MoveNext()

@@ -629,9 +629,9 @@ Partial Public MustInherit Class _DecimoTerceiro
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past the end performs RowCount moves from the start. For example,
-        ' with RowCount 5 and Index 9 there are 5 moves, the same as Index 5.
-        If Index >= Me.RowCount Then Me.Rewind() : For i = 0 To Me.RowCount - 1 : Me.MoveNext() : Next : Return
+        ' An index at or past the end performs RowCount - 1 moves from the start. For
+        ' example, with RowCount 5 and Index 9 there are 4 moves, the same as Index 5.
+        If Index >= Me.RowCount Then Me.Rewind() : For i = 0 To Me.RowCount - 2 : Me.MoveNext() : Next : Return
         ' A zero or negative index leaves the position on the first row after rewinding.
         If Index <= 0 Then Me.Rewind() : Return
 

@@ -415,16 +415,16 @@ Public MustInherit Class _DeclaracaoEscolar
 
     ''' <summary>
     ''' This positions the cursor by walking from the first row. It costs Index MoveNext calls.
-    ''' Index 0 or below lands on the first row. Index equal to or above RowCount makes RowCount
-    ''' moves, which ends past the last row. Example: Index 2 runs Rewind and then two MoveNext
-    ''' calls, landing on the third row.
+    ''' Index 0 or below lands on the first row. Index equal to or above RowCount makes
+    ''' RowCount - 1 moves, which ends on the last row. Example: Index 2 runs Rewind and then
+    ''' two MoveNext calls, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

@@ -533,7 +533,7 @@ Public MustInherit Class _DeclaracoesMunicipais
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -904,12 +904,12 @@ Public MustInherit Class _DeclaracoesMunicipaisNotasFiscais
 
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An Index at or past RowCount moves RowCount times from the first row, which leaves the
-		' cursor past the last row. Zero or a negative Index lands on the first row. Otherwise,
-		' for example, Index 3 makes three moves and ends on the fourth row.
+		' An Index at or past RowCount moves RowCount - 1 times from the first row, which leaves
+		' the cursor on the last row. Zero or a negative Index lands on the first row.
+		' Otherwise, for example, Index 3 makes three moves and ends on the fourth row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -330,15 +330,15 @@ Partial Public MustInherit Class _Departamentos
 
     ''' <summary>
     ''' Moves the cursor to row Index, counting from 0, by rewinding and stepping forward. Index
-    ''' &lt;= 0 stays on the first row. Index &gt;= RowCount steps RowCount times, which ends
-    ''' past the last row. For example, with 3 rows, Index 1 gives the second row and Index 5
-    ''' ends after the third row.
+    ''' &lt;= 0 stays on the first row. Index &gt;= RowCount steps RowCount - 1 times, which
+    ''' ends on the last row. For example, with 3 rows, Index 1 gives the second row and Index 5
+    ''' ends on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2946,17 +2946,17 @@ Public MustInherit Class _Dependente
 
     ''' <summary>
     ''' Positions the cursor on the row at a zero-based Index. It rewinds and steps forward
-    ''' every time, so the cost grows with Index. An Index at or above RowCount takes RowCount
-    ''' steps and leaves the cursor past the last row; zero or a negative Index stays on the
-    ''' first row. Example: with RowCount 3, Index 2 takes two MoveNext calls and lands on the
-    ''' third row, while Index 7 takes three and ends past the end.
+    ''' every time, so the cost grows with Index. An Index at or above RowCount takes
+    ''' RowCount - 1 steps and leaves the cursor on the last row; zero or a negative Index
+    ''' stays on the first row. Example: with RowCount 3, Index 2 takes two MoveNext calls and
+    ''' lands on the third row, while Index 7 takes two and ends on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' RowCount steps from the rewound position go one past the last row. With RowCount
-            ' 0 the loop does not run.
-            For Contador As Integer = 0 To Me.RowCount - 1
+            ' RowCount - 1 steps from the rewound position go to the last row. With RowCount 0
+            ' the loop does not run.
+            For Contador As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1253,11 +1253,11 @@ Public MustInherit Class _Depreciacao
     ''' MoveNext calls run and the cursor lands on the third row.
     ''' </summary>
     Public Sub Item ( index As int32 )
-        ' An index at or past the end steps over every row and leaves the cursor past the last
-        ' one. With RowCount 3 and index 5, three MoveNext calls run, not five.
+        ' An index at or past the end steps over every row and leaves the cursor on the last
+        ' row. With RowCount 3 and index 5, two MoveNext calls run, not five.
         if index >= me.RowCount then
             MyBase.Rewind()
-            For i As Integer = 0 To me.RowCount-1
+            For i As Integer = 0 To me.RowCount-2
                 MyBase.MoveNext()
             Next      
         Exit Sub

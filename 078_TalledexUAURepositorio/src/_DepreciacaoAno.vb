@@ -743,13 +743,13 @@ Public MustInherit Class _DepreciacaoAno
 		Public Sub Item(ByVal [Index] As Int32)
 			'Posiciona no item de indice desejado.
 			Dim Cont As Integer
-			' An Index at or past RowCount advances past every row, leaving the cursor after the
-			' last one. An Index at or below zero stays on the first row. Otherwise the index is
+			' An Index at or past RowCount advances to the last row, leaving the cursor there.
+			' An Index at or below zero stays on the first row. Otherwise the index is
 			' zero-based: Index 3 rewinds and advances three times, landing on the fourth row.
 			' Every call starts over from the first row.
 			If [Index] >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For Cont = 0 To (MyBase.RowCount - 1)
+				For Cont = 0 To (MyBase.RowCount - 2)
 					MyBase.MoveNext()
 				Next
 				Exit Sub

@@ -331,11 +331,11 @@ Public MustInherit Class _DepreciacaoContaContabil
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index of RowCount or more steps RowCount times from the first row, which leaves
-        ' the cursor past the last row.
+        ' An index of RowCount or more steps RowCount - 1 times from the first row, which
+        ' leaves the cursor on the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To (Me.RowCount - 1)
+            For i = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

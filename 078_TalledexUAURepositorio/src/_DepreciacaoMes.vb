@@ -503,13 +503,14 @@ Public Sub Item(Index As Integer)
 
 Dim i As Integer
 
-' An Index at or past RowCount moves the cursor RowCount times after Rewind, which
-' leaves it past the last row. With 5 rows, Index 7 makes 5 moves and ends at EOF.
+' An Index at or past RowCount moves the cursor RowCount - 1 times after Rewind,
+' which leaves it on the last row. With 5 rows, Index 7 makes 4 moves and ends on
+' the last row.
 If Index >= Me.RowCount Then
 
 Me.Rewind()
 
-For i = 0 To Me.RowCount - 1
+For i = 0 To Me.RowCount - 2
 	Me.MoveNext
 Next
 

@@ -1217,13 +1217,13 @@ Public MustInherit Class _DescAcrManutencao
 	''' <summary>
 	''' Positions the cursor by stepping from the first row. Index 0 or negative stays on the first
 	''' row. Index 2 makes two moves, reaching the third row. Any Index at or beyond RowCount makes
-	''' RowCount moves, which steps past the last row. With RowCount 5 and Index 7, that is five
+	''' RowCount - 1 moves, which steps to the last row. With RowCount 5 and Index 7, that is four
 	''' moves.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For idx As Integer = 0 To Me.RowCount - 1
+            For idx As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -711,11 +711,11 @@ Public MustInherit Class _DescCotacao
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or past RowCount moves one step past the last row and leaves the cursor
-        ' at EOF. With 3 rows and Index 5, three MoveNext calls run.
+        ' An Index at or past RowCount moves to the last row. With 3 rows and Index 5, two
+        ' MoveNext calls run.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

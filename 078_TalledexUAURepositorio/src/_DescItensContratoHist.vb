@@ -1690,8 +1690,8 @@ Public MustInherit Class _DescItensContratoHist
 	''' <summary>
 	''' Moves to the row at zero-based Index by calling Rewind and then stepping forward, so each
 	''' call costs up to Index steps. Index 0 or below only rewinds. Index at or past RowCount steps
-	''' RowCount times, one more step than reaching the last row needs. Example: with 5 rows, Index
-	''' 3 means Rewind plus 3 MoveNext calls, and Index 9 means Rewind plus 5.
+	''' RowCount - 1 times. Example: with 5 rows, Index 3 means Rewind plus 3 MoveNext calls, and
+	''' Index 9 means Rewind plus 4.
 	''' </summary>
 	Public Sub Item( ByVal Index As Integer)
         Dim _Count As System.Int32 = 0
@@ -1700,7 +1700,7 @@ Public MustInherit Class _DescItensContratoHist
         ' its loop runs zero times, and only Rewind happens.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For _Count = 0 To Me.RowCount - 1
+            For _Count = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -627,11 +627,11 @@ End Function
 Public Sub Item(ByVal Index As Integer)
 
 ' An Index at or beyond RowCount steps through every row from the start, so the
-' position ends past the last row. Example: with RowCount 3 and Index 5, it makes
-' three MoveNext calls after Rewind.
+' position ends on the last row. Example: with RowCount 3 and Index 5, it makes
+' two MoveNext calls after Rewind.
 If Index >= Me.RowCount Then
 Me.Rewind()
-For i As Integer = 0 To Me.RowCount - 1
+For i As Integer = 0 To Me.RowCount - 2
 	Me.MoveNext()
 Next
 Return

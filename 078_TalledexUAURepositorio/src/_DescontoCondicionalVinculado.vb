@@ -631,14 +631,14 @@ Public MustInherit Class _DescontoCondicionalVinculado
 
 		''' <summary>
 		''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. An
-		''' Index at or above RowCount steps RowCount times from the start. An Index of zero or
-		''' below only rewinds, so 0 and negative values behave the same.
+		''' Index at or above RowCount steps RowCount - 1 times from the start. An Index of zero
+		''' or below only rewinds, so 0 and negative values behave the same.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 
 				If Index >= Me.RowCount Then	'Posicionar no ultimo registro
 						Me.Rewind()
-						For i = 0 To Me.RowCount - 1
+						For i = 0 To Me.RowCount - 2
 								Me.MoveNext()
 						Next
 						Exit Sub

@@ -1251,14 +1251,14 @@ End Class
 	''' <summary>
 	''' Positions are zero-based from the first row. Index 0 or any negative value rewinds to the
 	''' first row, and Index 2 leaves the cursor on the third row. Index at or beyond RowCount moves
-	''' RowCount times from the first row, one step past the last row. With no rows and Index 0, the
-	''' first branch runs and only rewinds.
+	''' RowCount - 1 times from the first row, to the last row. With no rows and Index 0, the first
+	''' branch runs and only rewinds.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For x As Integer = 0 To MyBase.RowCount -1
+            For x As Integer = 0 To MyBase.RowCount -2
                 MyBase.MoveNext
             Next
         ElseIf Index <= 0 Then

@@ -753,14 +753,14 @@ Public MustInherit Class _DescontoContrato
     ''' Positions the cursor by walking from the start rather than jumping. The walk counts from
     ''' the position Rewind sets. For example, Index 3 on ten rows makes three MoveNext calls
     ''' and lands on row 3 counting from 0. Zero and any negative Index stop right after Rewind.
-    ''' An Index equal to or above RowCount makes RowCount calls, one step past the row that
-    ''' Index = RowCount - 1 reaches. Cost grows with Index, because every call starts again
-    ''' from Rewind.
+    ''' An Index equal to or above RowCount makes RowCount - 1 calls, reaching the same row as
+    ''' Index = RowCount - 1. Cost grows with Index, because every call starts again from
+    ''' Rewind.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I As Integer = 0 To MyBase.RowCount - 1
+            For I As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

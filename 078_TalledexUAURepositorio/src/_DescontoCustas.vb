@@ -1618,15 +1618,15 @@ Public Class WhereClause
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so the
 	''' cost grows with Index. An Index of 0 or less lands on the first row. An Index equal to or
-	''' above RowCount steps RowCount times and leaves the cursor past the last row, at EOF.
-	''' Example: with 5 rows, Item(3) rewinds and calls MoveNext 3 times to reach the fourth row,
-	''' and Item(7) calls MoveNext 5 times and ends at EOF.
+	''' above RowCount steps RowCount - 1 times and leaves the cursor on the last row. Example:
+	''' with 5 rows, Item(3) rewinds and calls MoveNext 3 times to reach the fourth row, and
+	''' Item(7) calls MoveNext 4 times and ends on the last row.
 	''' </summary>
 	Public Sub [Item](ByVal Index As Integer)
 		
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next			
 		ElseIf Index <= 0 Then

@@ -316,9 +316,10 @@ Public MustInherit Class _Desenvolvedores
 
     
     ''' <summary>
-    ''' This moves the cursor to a zero-based row. An Index of RowCount or more walks RowCount
-    ''' steps from the start, which ends past the last row. An Index of zero or less goes to the
-    ''' first row. For example, Index 2 rewinds and then moves twice, landing on the third row.
+    ''' This moves the cursor to a zero-based row. An Index of RowCount or more walks
+    ''' RowCount - 1 steps from the start, which ends on the last row. An Index of zero or less
+    ''' goes to the first row. For example, Index 2 rewinds and then moves twice, landing on the
+    ''' third row.
     ''' On an empty set any non-negative Index only rewinds.
     ''' </summary>
     Sub Item(ByVal Index As int32)
@@ -328,7 +329,7 @@ Public MustInherit Class _Desenvolvedores
         
             Dim i As Integer
 
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

@@ -1715,8 +1715,8 @@ Public MustInherit Class _DiarioEquipamento
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 3
 	''' rewinds and calls MoveNext three times, landing on the fourth row. Any Index at or above
-	''' RowCount steps RowCount times, leaving the cursor past the last row. Zero or a negative
-	''' Index leaves it on the first row. Cost grows linearly with Index.
+	''' RowCount steps RowCount - 1 times, leaving the cursor on the last row. Zero or a
+	''' negative Index leaves it on the first row. Cost grows linearly with Index.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -1728,7 +1728,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Me.Rewind()
 
-			For Counter = 0 To Me.RowCount - 1
+			For Counter = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

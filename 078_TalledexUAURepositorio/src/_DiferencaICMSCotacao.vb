@@ -1431,9 +1431,9 @@ MustInherit Public Class _DiferencaICMSCotacao
 
 	''' <summary>
 	''' This moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index
-	''' 0 or below gives the first row. Index at or past RowCount steps RowCount times, which leaves
-	''' the cursor after the last row. With RowCount 3, Index 2 makes two MoveNext calls and lands
-	''' on the third row, while Index 5 makes three and ends past the end.
+	''' 0 or below gives the first row. Index at or past RowCount steps RowCount - 1 times, which
+	''' leaves the cursor on the last row. With RowCount 3, Index 2 makes two MoveNext calls and
+	''' lands on the third row, while Index 5 makes two and ends on the last row.
 	''' </summary>
 	Public Overloads Sub Item( Index as Integer)
     	Dim i as Integer
@@ -1441,7 +1441,7 @@ MustInherit Public Class _DiferencaICMSCotacao
     	' RowCount is read on each pass, so it must be current before the cursor is walked.
     	if Index >= RowCount then
     		Rewind() 
-    		For i = 0 to RowCount - 1
+    		For i = 0 to RowCount - 2
     			MoveNext()
     		Next
     	elseif Index <= 0 then

@@ -606,12 +606,12 @@ Public MustInherit Class _DistribuicaoLucro
         Dim i As Integer
 
         ' Index is zero-based, so Index 2 rewinds and moves twice, landing on the third row. Index
-        ' 0 or below rewinds to the first row. An Index equal to or past RowCount moves RowCount
-        ' times: with 3 rows and Index 5, the cursor steps past the last row. With no rows,
-        ' nothing moves after Rewind.
+        ' 0 or below rewinds to the first row. An Index equal to or past RowCount moves
+        ' RowCount - 1 times: with 3 rows and Index 5, the cursor steps to the last row. With no
+        ' rows, nothing moves after Rewind.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

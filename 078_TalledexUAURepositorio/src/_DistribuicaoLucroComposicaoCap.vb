@@ -476,13 +476,12 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCap
 
 #Region "Item Movement"
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount makes RowCount moves after Rewind, one more than
-        ' reaching the last row takes.
+        ' An index at or past RowCount makes RowCount - 1 moves after Rewind.
         If Index >= Me.RowCount Then
             Dim i As Integer
             Dim Number As Integer
             Me.Rewind()
-            Number = Me.RowCount - 1
+            Number = Me.RowCount - 2
             For i = 0 To Number
                 Me.MoveNext()
             Next

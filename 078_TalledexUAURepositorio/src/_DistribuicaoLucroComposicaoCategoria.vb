@@ -456,13 +456,13 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCategoria
 
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. With
-    ''' RowCount 3, Index 2 takes two MoveNext calls to reach the third row. Index 5 takes three and
-    ''' ends at EOF. Index 0 or below stays on the first row.
+    ''' RowCount 3, Index 2 takes two MoveNext calls to reach the third row. Index 5 takes two and
+    ''' ends on the last row. Index 0 or below stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
-            Rewind() 'end on next row = eof 
-            For i As Integer = 0 To RowCount - 1
+            Rewind() 'end on last row 
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
 

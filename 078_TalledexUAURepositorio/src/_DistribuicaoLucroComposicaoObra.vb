@@ -575,13 +575,13 @@ End Class
    ''' <summary>
    ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For example,
    ''' Index 2 takes two MoveNext calls and lands on the third row. Index 0 or below stays on the
-   ''' first row. Index at or past RowCount takes RowCount steps, leaving the cursor one step
-   ''' beyond the last row.
+   ''' first row. Index at or past RowCount takes RowCount - 1 steps, leaving the cursor on the
+   ''' last row.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer)
        If Index >= Me.RowCount Then
            Me.Rewind()
-           For i As Integer = 0 To Me.RowCount - 1
+           For i As Integer = 0 To Me.RowCount - 2
                Me.MoveNext()
            Next
            Return

@@ -626,14 +626,14 @@ Public MustInherit Class _DistribuicaoLucroComposicaoSocio : Inherits SqlClientE
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost
     ''' grows with Index. Index 0 or below gives the first row. With RowCount 3, Index 2 takes
-    ''' two steps to the third row. Index 5 takes three steps and leaves the cursor past the
-    ''' last row.
+    ''' two steps to the third row. Index 5 takes two steps and leaves the cursor on the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -811,11 +811,11 @@ Public MustInherit Class _DistribuicaoLucroGerada
 	Public Sub Item(ByVal Index as Integer)
 
 		Dim i as Integer
-		' An index at or beyond RowCount moves past the last row, leaving the cursor at
-		' end-of-file. It does not raise an error.
+		' An index at or beyond RowCount moves to the last row, leaving the cursor
+		' there. It does not raise an error.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For i = 0 to MyBase.RowCount - 1
+			For i = 0 to MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

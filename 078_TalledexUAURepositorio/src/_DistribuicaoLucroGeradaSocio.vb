@@ -3209,16 +3209,17 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocio
     ''' <summary>
     ''' Moves to the row at zero-based Index by rewinding and stepping forward. Index 3 rewinds
     ''' and steps three times, landing on the fourth row. Index 0 or any negative value leaves
-    ''' the cursor on the first row. Index equal to or above RowCount steps RowCount times,
-    ''' which moves past the last row. Each call restarts from the first row, so the cost grows
+    ''' the cursor on the first row. Index equal to or above RowCount steps RowCount - 1 times,
+    ''' which moves to the last row. Each call restarts from the first row, so the cost grows
     ''' with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
-            ' Stepping RowCount times from the first row leaves the cursor past the last row.
+            ' Stepping RowCount - 1 times from the first row leaves the cursor on the last
+            ' row.
             ' No row is current after this branch.
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

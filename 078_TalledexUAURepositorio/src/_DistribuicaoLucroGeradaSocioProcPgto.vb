@@ -392,11 +392,11 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocioProcPgto
         ' Moves the cursor so that Index, counted from zero, is the current row. For example,
         ' Index 2 means Rewind and then two MoveNext calls, landing on the third row.
         If Index >= MyBase.RowCount Then
-            ' An Index at or beyond RowCount moves once per row from the first row, which
-            ' leaves the cursor past the last row. For example, RowCount 3 and Index 5 give
-            ' three MoveNext calls.
+            ' An Index at or beyond RowCount moves once per row after the first, which
+            ' leaves the cursor on the last row. For example, RowCount 3 and Index 5 give
+            ' two MoveNext calls.
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

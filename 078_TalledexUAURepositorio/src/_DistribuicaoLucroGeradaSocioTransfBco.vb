@@ -457,7 +457,7 @@ Inherits SqlClientEntity
     'VERIFICAR LIMITES DE RETORNO
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For t As Integer = 0 To Me.RowCount - 1
+      For t As Integer = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
     Elseif Index <= 0 Then

@@ -951,13 +951,12 @@ Public MustInherit Class _DistribuicaoLucroGeradaValor
 	
 	Public Sub Item(ByVal Index As Integer)
 		
-		' An index at or past RowCount moves the cursor past the last row, leaving it at EOF. An
-		' index of zero or below rewinds to the first row. Otherwise the cursor rewinds and steps
-		' forward Index times; for example, Item(3) calls MoveNext three times and lands on the
-		' fourth row.
+		' An index at or past RowCount moves the cursor to the last row. An index of zero or
+		' below rewinds to the first row. Otherwise the cursor rewinds and steps forward Index
+		' times; for example, Item(3) calls MoveNext three times and lands on the fourth row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

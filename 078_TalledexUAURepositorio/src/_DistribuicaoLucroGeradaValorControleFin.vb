@@ -491,11 +491,11 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorControleFin
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An index at or past RowCount steps RowCount times, which leaves the cursor past the
-		' last row rather than raising an error.
+		' An index at or past RowCount steps RowCount - 1 times, which leaves the cursor on
+		' the last row rather than raising an error.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

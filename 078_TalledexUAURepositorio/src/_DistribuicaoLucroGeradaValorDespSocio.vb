@@ -700,9 +700,9 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorDespSocio
 
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so each call costs Index moves. Index at
-    ''' or past RowCount steps RowCount times, one more than the last row needs. For example,
-    ''' RowCount 3 and Index 7 make three moves, where the last row needs two. Index zero or below
-    ''' stays at the rewound position. Index 2 lands two rows after it.
+    ''' or past RowCount steps RowCount - 1 times. For example, RowCount 3 and Index 7 make two
+    ''' moves, which reach the last row. Index zero or below stays at the rewound position. Index 2
+    ''' lands two rows after it.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -710,7 +710,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorDespSocio
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

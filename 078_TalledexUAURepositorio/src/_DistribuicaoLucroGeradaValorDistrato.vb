@@ -1540,12 +1540,11 @@ End Class
 		Dim i As Integer
 
 		' Positions the cursor by counting moves from the first row. Example with RowCount 5:
-		' Item(2) rewinds and moves twice, to the third row. Item(7) moves five times, one
-		' past the last row. Item(-1) stays on the first row. With no rows, any index just
-		' rewinds.
+		' Item(2) rewinds and moves twice, to the third row. Item(7) moves four times, to the
+		' last row. Item(-1) stays on the first row. With no rows, any index just rewinds.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To (MyBase.RowCount - 1)
+			For i = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1156,13 +1156,13 @@ End Property
 	public Sub Item(ByVal Index as Integer)
 
 		' Positions the cursor instead of returning a row. An index at or past RowCount walks
-		' every row and leaves the cursor past the last one. Zero or a negative index goes to
+		' every row and leaves the cursor on the last row. Zero or a negative index goes to
 		' the first row. Otherwise the cursor moves Index times from the first row, e.g. Index
 		' 3 with 10 rows lands on the fourth row. Each call starts again from the first row,
 		' so the cost grows with Index. With nothing loaded, any index only rewinds.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 to Me.RowCount -1
+			For i As Integer = 0 to Me.RowCount -2
 				Me.MoveNext()
 			Next
 			Return

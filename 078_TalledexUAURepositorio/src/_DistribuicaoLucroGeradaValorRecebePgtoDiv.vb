@@ -1338,12 +1338,12 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorRecebePgtoDiv
 	''' </remarks>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or past RowCount rewinds and then moves RowCount times. This leaves the
-		' cursor past the last row (EOF), not on it. Example: RowCount 3 and Index 7 make three
-		' MoveNext calls, which end after the third row.
+		' An Index at or past RowCount rewinds and then moves RowCount - 1 times. This leaves
+		' the cursor on the last row. Example: RowCount 3 and Index 7 make two MoveNext calls,
+		' which end on the third row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

@@ -787,7 +787,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorTransfBco
 
     ''' <summary>
     ''' Positions the cursor by stepping forward from the first row. Index 0 or below stays on
-    ''' the first row, and an index of RowCount or more moves past the last row, ending at EOF.
+    ''' the first row, and an index of RowCount or more moves to the last row.
     ''' Index 3 rewinds and calls MoveNext three times, landing on the fourth row. Every call
     ''' starts again from the first row, so the cost grows with the index.
     ''' </summary>
@@ -796,7 +796,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorTransfBco
         ' With no rows loaded every index takes this branch, and the loop runs zero times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To (Me.RowCount - 1)
+            For i As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
             Exit Sub

@@ -1021,12 +1021,12 @@ Public MustInherit Class _Divulgacao
 
         Dim i As Integer, Maximo As Integer
 
-        ' Index is zero-based. An Index at or past RowCount moves RowCount steps from the first
-        ' row, which leaves the cursor past the last row. For example, with RowCount 3 and Index
-        ' 5, three MoveNext calls are made. Zero or a negative Index stays on the first row.
+        ' Index is zero-based. An Index at or past RowCount moves RowCount - 1 steps from the
+        ' first row, which leaves the cursor on the last row. For example, with RowCount 3 and
+        ' Index 5, two MoveNext calls are made. Zero or a negative Index stays on the first row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            Maximo = MyBase.RowCount - 1
+            Maximo = MyBase.RowCount - 2
             For i = 0 To Maximo
                 MyBase.MoveNext()
             Next 

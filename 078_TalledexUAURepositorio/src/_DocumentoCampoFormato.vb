@@ -1186,12 +1186,12 @@ Public MustInherit Class _DocumentoCampoFormato
 	Public Shadows Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or past RowCount leaves the cursor after the last row. For RowCount 3
-		' and Index 5, it rewinds and moves three times. Zero and negative indexes both land
-		' on the first row.
+		' An index at or past RowCount leaves the cursor on the last row. For RowCount 3 and
+		' Index 5, it rewinds and moves twice. Zero and negative indexes both land on the
+		' first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

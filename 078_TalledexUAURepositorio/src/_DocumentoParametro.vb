@@ -613,14 +613,14 @@ Public MustInherit Class _DocumentoParametro
     ''' <summary>
     ''' Positions the cursor by counting from the first row, so each call costs up to Index
     ''' moves. An Index of zero or less lands on the first row. An Index at or past RowCount
-    ''' makes RowCount moves from the first row. With 3 rows, Item(1) rewinds and moves once to
-    ''' the second row, and Item(7) rewinds and moves three times.
+    ''' makes RowCount - 1 moves from the first row. With 3 rows, Item(1) rewinds and moves
+    ''' once to the second row, and Item(7) rewinds and moves twice.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount() Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

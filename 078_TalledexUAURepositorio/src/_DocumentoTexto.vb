@@ -467,14 +467,14 @@ Public MustInherit Class _DocumentoTexto
 
 	''' <summary>
 	''' This positions the cursor by counting MoveNext calls from the first row. For example, with
-	''' RowCount 3, Index 2 makes two moves and lands on the third row. Index 5 makes three moves
-	''' and lands past the last row. Index 0 or a negative value stays on the first row.
+	''' RowCount 3, Index 2 makes two moves and lands on the third row. Index 5 makes two moves
+	''' and lands on the last row. Index 0 or a negative value stays on the first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		Dim i As Integer
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To (RowCount - 1)
+			For i = 0 To (RowCount - 2)
 				MoveNext()
 			Next
 		Else

@@ -972,11 +972,11 @@ Public MustInherit Class _EPIAmbTrabalho
 			End If
 		Else
 
-			' An Index equal to or past RowCount steps RowCount times from the first row,
-			' which moves past the last row. For RowCount 5 and Index 9 that is five MoveNext
+			' An Index equal to or past RowCount steps RowCount - 1 times from the first row,
+			' which moves to the last row. For RowCount 5 and Index 9 that is four MoveNext
 			' calls, not nine.
 			MyBase.Rewind()
-			For i As Integer = 0 to MyBase.RowCount - 1 Step 1
+			For i As Integer = 0 to MyBase.RowCount - 2 Step 1
 				MyBase.MoveNext()
 			Next
 		End If

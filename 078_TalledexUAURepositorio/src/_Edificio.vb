@@ -709,15 +709,15 @@ Public MustInherit Class _Edificio
 	
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index by rewinding and stepping forward, so
-	''' the cost grows with Index. An Index at or beyond RowCount steps RowCount times and ends
-	''' one step past the last row. An Index of zero or less leaves the first row current. For
+	''' the cost grows with Index. An Index at or beyond RowCount steps RowCount - 1 times and
+	''' ends on the last row. An Index of zero or less leaves the first row current. For
 	''' example, with RowCount 3, Index 1 makes one MoveNext and lands on the second row, while
-	''' Index 5 makes three and ends past the third.
+	''' Index 5 makes two and ends on the third.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer) 
 		If Index >= Me.RowCount Then 
 			Me.Rewind
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next  
 		ElseIf Index <= 0 Then 

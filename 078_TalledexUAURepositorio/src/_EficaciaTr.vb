@@ -797,11 +797,11 @@ Public MustInherit Class _EficaciaTr
 	Public Sub Item(ByVal Index as Integer) 
 		Dim iCont As Integer 
 	
-		' An index at or beyond RowCount steps RowCount times, which leaves the cursor one step
-		' past the last row. With RowCount 5 and Index 7, the cursor moves five times.
+		' An index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor on
+		' the last row. With RowCount 5 and Index 7, the cursor moves four times.
 		If (Index >= Me.RowCount) Then 
 			Me.Rewind()
-			For iCont = 0 to (Me.RowCount-1) 
+			For iCont = 0 to (Me.RowCount-2) 
 				Me.MoveNext()
 			Next 
 		ElseIf (Index <= 0) Then 

@@ -865,15 +865,14 @@ Public MustInherit Class _EmailCorporativo
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. With three rows: Index 2 means Rewind then two
 	''' MoveNext, giving the third row. Index 0 or below stays on the first row. Index 3 or above
-	''' steps past the last row.
+	''' steps to the last row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 		Dim i As Integer
-		' An Index at or beyond RowCount is not an error. The cursor ends one step past the last
-		' row.
+		' An Index at or beyond RowCount is not an error. The cursor ends on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 to MyBase.RowCount - 1
+			For i = 0 to MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -797,13 +797,13 @@ Public MustInherit Class _EmailsBloqueados
     Public Sub Item(ByVal Index As Integer)
         ' The cursor is positioned by rewinding and then stepping forward, so the cost grows
         ' with Index. With RowCount 5, Index 2 ends on the third row. Index 0 or below ends on
-        ' the first row. Index 5 or above steps 5 times, which leaves the cursor past the last
+        ' the first row. Index 5 or above steps 4 times, which leaves the cursor on the last
         ' row.
         Dim count As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For count = 0 To Me.RowCount - 1 Step 1
+            For count = 0 To Me.RowCount - 2 Step 1
                 Me.MoveNext()
             Next
 

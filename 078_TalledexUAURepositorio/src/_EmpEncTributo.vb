@@ -356,16 +356,16 @@ Public MustInherit Class _EmpEncTributo
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With
     ''' RowCount 3, Index 2 calls MoveNext twice and lands on the third row. Index 5 calls
-    ''' MoveNext three times and leaves the cursor past the last row. Zero or a negative Index
-    ''' stays on the first row.
+    ''' MoveNext twice and leaves the cursor on the last row. Zero or a negative Index stays
+    ''' on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' Any Index at or beyond RowCount steps once per row, so the cursor ends past the end
-        ' rather than on the last row.
+        ' Any Index at or beyond RowCount steps once per row after the first, so the cursor
+        ' ends on the last row.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
 

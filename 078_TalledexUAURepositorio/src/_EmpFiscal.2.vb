@@ -516,7 +516,7 @@ Partial Public MustInherit Class _EmpFiscal
 			' NOTE: If the index is greater than the row count, simply advance to the last row.
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index > 0 Then

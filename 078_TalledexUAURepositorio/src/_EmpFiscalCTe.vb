@@ -818,12 +818,12 @@ Public MustInherit Class _EmpFiscalCTe
     ''' <summary>
     ''' Positions the cursor by stepping from the first row. Index 0 or below stays on the first
     ''' row. Index 2 does two MoveNext calls and lands on the third row. An index at or past
-    ''' RowCount steps RowCount times, one row past the last.
+    ''' RowCount steps RowCount - 1 times, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount() 
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount() - 1
+            For i = 0 To MyBase.RowCount() - 2
                 MyBase.MoveNext()
             Next
         Else 

@@ -351,14 +351,14 @@ Public MustInherit Class _EmpFiscalICMS
 #Region "MOVIMENTACAO"
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. If Index
-    ''' is RowCount or more, it moves RowCount times and ends past the last row. If Index is zero or
-    ''' negative, it stays on the first row. Example: with 3 rows, Item(2) moves twice to the third
-    ''' row, and Item(5) moves three times, past the end.
+    ''' is RowCount or more, it moves RowCount - 1 times and ends on the last row. If Index is zero
+    ''' or negative, it stays on the first row. Example: with 3 rows, Item(2) moves twice to the
+    ''' third row, and Item(5) moves twice, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

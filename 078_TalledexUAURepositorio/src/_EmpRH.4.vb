@@ -445,11 +445,11 @@ Partial Public MustInherit Class _EmpRH
         ' executar o movenext trinta mil vezes, então simplesmente
         ' crirtica o Index (Index = rowcount)
         Dim x As Int32
-        ' For example, with RowCount 5, Index 7 calls MoveNext five times, while Index 2 calls
+        ' For example, with RowCount 5, Index 7 calls MoveNext four times, while Index 2 calls
         ' it twice and lands on the third row. Negative indexes behave like 0.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For x = 0 To Me.RowCount - 1
+            For x = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

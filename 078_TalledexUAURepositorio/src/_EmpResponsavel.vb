@@ -1224,13 +1224,13 @@ cmd)
     ''' <summary>
     ''' Moves the cursor instead of returning a row. An Index of 0 or below goes to the first row.
     ''' An Index of 3 rewinds and moves three times, landing on the fourth row. An Index of RowCount
-    ''' or more moves RowCount times, leaving the cursor past the last row. Each call starts with
+    ''' or more moves RowCount - 1 times, leaving the cursor on the last row. Each call starts with
     ''' Rewind, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next 'i
         Else

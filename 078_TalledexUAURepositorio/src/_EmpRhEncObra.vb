@@ -2714,13 +2714,13 @@ Public MustInherit Class _EmpRhEncObra
 	''' <summary>
 	''' Positions the cursor on the zero-based Index by rewinding and stepping forward, so the cost
 	''' grows with Index. Example: with 3 rows, Item(2) moves twice and lands on the third row.
-	''' Item(3) or more moves three times and ends after the last row.
+	''' Item(3) or more moves twice and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind() 
 			Dim i As Integer
-			For i = 0 to (Me.RowCount - 1) 
+			For i = 0 to (Me.RowCount - 2) 
 				Me.MoveNext()
 			Next i
 			Exit Sub

@@ -547,11 +547,11 @@ Partial Public MustInherit Class _EmpresaESocial
     ''' third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount makes RowCount steps from the first row. With RowCount 3
-        ' and Index 7, that is three MoveNext calls.
+        ' An Index at or beyond RowCount makes RowCount - 1 steps from the first row. With
+        ' RowCount 3 and Index 7, that is two MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

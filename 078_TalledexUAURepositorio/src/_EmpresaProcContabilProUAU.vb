@@ -949,14 +949,14 @@ Public MustInherit Class _EmpresaProcContabilProUAU
 	''' <summary>
 	''' Moves the cursor to zero-based row Index by rewinding and stepping forward, so the cost
 	''' grows with Index. For example, Index 3 takes three MoveNext calls and lands on the fourth
-	''' row. An Index at or past RowCount steps RowCount times and leaves the cursor past the last
-	''' row. Zero or a negative Index stays on the first row.
+	''' row. An Index at or past RowCount steps RowCount - 1 times and leaves the cursor on the
+	''' last row. Zero or a negative Index stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If index >= Me.RowCount Then
 			MyBase.Rewind
 			Dim i as Integer
-			for i = 0 to Me.RowCount-1
+			for i = 0 to Me.RowCount-2
 				MyBase.MoveNext()
 			next i
 		else

@@ -585,15 +585,15 @@ Partial Public MustInherit Class _Empresas
        ''' <summary>
        ''' This positions the cursor by rewinding and stepping forward, so the cost grows with
        ''' Index. An Index of zero or less lands on the first row. An Index of RowCount or more
-       ''' steps RowCount times, which is past the last row. With RowCount 5, Index 2 rewinds and
-       ''' moves twice to the third row, and Index 7 moves five times.
+       ''' steps RowCount - 1 times, which reaches the last row. With RowCount 5, Index 2 rewinds
+       ''' and moves twice to the third row, and Index 7 moves four times.
        ''' </summary>
        Public Overloads Sub Item(ByVal Index As Integer)
            ' With zero rows any Index takes this branch, the loop runs no times, and only Rewind
            ' happens.
            If Index >= Me.RowCount Then
                Me.Rewind()
-               For i As Integer = 0 To Me.RowCount - 1
+               For i As Integer = 0 To Me.RowCount - 2
                    Me.MoveNext()
                Next
                Return

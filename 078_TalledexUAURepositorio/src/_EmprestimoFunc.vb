@@ -2610,13 +2610,13 @@ Public MustInherit Class _EmprestimoFunc
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or beyond RowCount moves past the last row, because RowCount calls to
-		' MoveNext from the start leave the cursor at EOF. For example, with 5 rows, Item(9)
-		' makes 5 moves and ends after the fifth row.
+		' An index at or beyond RowCount moves to the last row, because RowCount - 1 calls
+		' to MoveNext from the start reach it. For example, with 5 rows, Item(9) makes 4
+		' moves and ends on the fifth row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

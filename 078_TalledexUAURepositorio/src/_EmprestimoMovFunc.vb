@@ -714,14 +714,14 @@ Public MustInherit Class _EmprestimoMovFunc
 #Region "MoveTo"
     ''' <summary>
     ''' Positions the cursor by walking from the first row. An index of zero or less stays on the
-    ''' first row. An index at or beyond RowCount makes RowCount moves, which from the first row
-    ''' ends past the last row. With 3 rows, Item(2) makes two moves to the third row, and Item(5)
-    ''' makes three moves and leaves no current row.
+    ''' first row. An index at or beyond RowCount makes RowCount - 1 moves, which from the first
+    ''' row ends on the last row. With 3 rows, Item(2) makes two moves to the third row, and
+    ''' Item(5) makes two moves and leaves the last row current.
     ''' </summary>
     Public Overloads Sub Item(ByVal [Index] As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For aux As Integer = 0 To Me.RowCount - 1
+            For aux As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

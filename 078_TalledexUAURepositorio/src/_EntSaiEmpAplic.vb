@@ -2803,12 +2803,13 @@ Public MustInherit Class _EntSaiEmpAplic
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
-		' An Index at or past RowCount does not fail. It rewinds and then steps RowCount times,
-		' leaving the cursor beyond the last row. With 3 rows, Index 5 makes 3 MoveNext calls.
+		' An Index at or past RowCount does not fail. It rewinds and then steps RowCount - 1
+		' times, leaving the cursor on the last row. With 3 rows, Index 5 makes 2 MoveNext
+		' calls.
 		If Index >=  Me.RowCount Then
 			Me.Rewind()
 			Dim a As Integer
-			For a = 0 To Me.RowCount - 1 Step 1
+			For a = 0 To Me.RowCount - 2 Step 1
 				Me.MoveNext()
 			Next
 			Return

@@ -364,15 +364,15 @@ Public MustInherit Class _EntSaiEmpAplicDadosProcParam
 
     ''' <summary>
     ''' Moves the cursor to a zero-based row. An index of zero or less goes to the first row. An
-    ''' index of RowCount or more moves RowCount times from the first row and ends past the last
+    ''' index of RowCount or more moves RowCount - 1 times from the first row and ends on the last
     ''' row. For example, with 3 rows, Item(2) makes two MoveNext calls and lands on the third row,
-    ''' while Item(5) makes three calls and ends past the end.
+    ''' while Item(5) makes two calls and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

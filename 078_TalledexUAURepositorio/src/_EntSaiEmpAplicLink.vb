@@ -478,10 +478,10 @@ Public MustInherit Class _EntSaiEmpAplicLink
 
 	''' <summary>
 	''' Moves the current row to a zero-based index by rewinding and then stepping forward, so each
-	''' call costs Index moves. An index at or beyond RowCount steps RowCount times and leaves the
-	''' cursor past the last row. Zero or a negative index leaves it on the first row. With 3 rows,
-	''' Item(2) makes 2 moves and lands on the third row, and Item(5) makes 3 moves and ends at
-	''' end-of-file.
+	''' call costs Index moves. An index at or beyond RowCount steps RowCount - 1 times and leaves
+	''' the cursor on the last row. Zero or a negative index leaves it on the first row. With 3
+	''' rows, Item(2) makes 2 moves and lands on the third row, and Item(5) makes 2 moves and ends
+	''' on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		
@@ -489,12 +489,12 @@ Public MustInherit Class _EntSaiEmpAplicLink
 		Dim i As Integer
 		
 		' With no rows loaded, RowCount is 0, so every index comes here. The loop then runs from 0
-		' to -1, which means only Rewind happens.
+		' to -2, which means only Rewind happens.
 		If Index >= MyBase.RowCount Then
 			
 			MyBase.Rewind()
 			
-			For IndexClient = 0 To (MyBase.RowCount - 1)
+			For IndexClient = 0 To (MyBase.RowCount - 2)
 				
 				MyBase.MoveNext()
 				

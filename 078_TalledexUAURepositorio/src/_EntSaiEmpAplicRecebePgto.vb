@@ -613,13 +613,13 @@ Public MustInherit Class _EntSaiEmpAplicRecebePgto
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row. Index is zero-based:
     ''' with 5 rows, Index 2 makes two moves and lands on the third row. Zero or a negative
-    ''' Index goes to the first row. An Index of RowCount or more makes one move per row and
-    ''' leaves the cursor past the last row.
+    ''' Index goes to the first row. An Index of RowCount or more makes one move per row after
+    ''' the first and leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item( ByVal Index as Integer)
         If( Index >= Me.RowCount ) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf( Index <= 0 ) Then

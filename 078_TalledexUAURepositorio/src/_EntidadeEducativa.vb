@@ -459,12 +459,12 @@ Public MustInherit Class _EntidadeEducativa
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index, e.g. Index 2 gives two MoveNext calls and
     ''' lands on the third row. Index 0 or below rewinds to the first row. Index at or past
-    ''' RowCount steps RowCount times, which leaves the cursor past the last row.
+    ''' RowCount steps RowCount - 1 times, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

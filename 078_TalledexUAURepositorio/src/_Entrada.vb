@@ -1809,12 +1809,12 @@ Private _whereClause as WhereClause = Nothing
     ''' Positions the cursor by zero-based row index by rewinding and stepping forward. For
     ''' example, Index 2 means Rewind and then two MoveNext calls, which lands on the third row.
     ''' An index of 0 or below lands on the first row. An index of RowCount or more steps
-    ''' RowCount times, which moves past the last row.
+    ''' RowCount - 1 times, which moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Not (Index < Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1387,14 +1387,14 @@ Public MustInherit Class _Entrega
 	''' <summary>
 	''' Positions the cursor by counting MoveNext calls from the first row, so the cost grows with
 	''' Index. Index 0 or below gives the first row, and Index 2 gives the third row after two
-	''' moves. Any Index at or beyond RowCount moves RowCount times from the first row, which leaves
-	''' the cursor after the last row. For example, RowCount 3 and Index 5 make three moves.
+	''' moves. Any Index at or beyond RowCount moves RowCount - 1 times from the first row, which
+	''' leaves the cursor on the last row. For example, RowCount 3 and Index 5 make two moves.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	If (Index >= MyBase.RowCount) Then
 		MyBase.Rewind()
 		Dim i As Integer
-		For i = 0 To MyBase.RowCount - 1
+		For i = 0 To MyBase.RowCount - 2
 		  MyBase.MoveNext()
 		Next
 	ElseIf (Index <= 0) Then

@@ -1584,16 +1584,16 @@ Public MustInherit Class _Envelopes
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
-    ''' grows with Index. An Index at or past RowCount steps RowCount times and leaves the cursor
-    ''' past the last row. Zero or a negative Index stays on the first row. For example, Index 2 on
-    ''' five rows rewinds and then moves twice.
+    ''' grows with Index. An Index at or past RowCount steps RowCount - 1 times and leaves the
+    ''' cursor on the last row. Zero or a negative Index stays on the first row. For example, Index
+    ''' 2 on five rows rewinds and then moves twice.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer) 
         If Index >= Me.RowCount Then
 
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

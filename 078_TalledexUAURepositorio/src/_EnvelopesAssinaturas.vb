@@ -65,14 +65,13 @@ Partial Public MustInherit Class _EnvelopesAssinaturas
     ''' <summary>
     ''' Moves the cursor by rewinding and then stepping forward, so each call costs up to Index
     ''' moves. A negative or zero Index leaves the first row current. An Index of RowCount or
-    ''' more steps past the last row and leaves the cursor at EOF. For example, with 3 rows,
-    ''' Item(5) makes 3 moves.
+    ''' more steps to the last row. For example, with 3 rows, Item(5) makes 2 moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next i
         ElseIf Index <= 0 Then

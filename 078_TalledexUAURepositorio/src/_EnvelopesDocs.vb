@@ -876,11 +876,11 @@ Public MustInherit Class _EnvelopesDocs
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or past RowCount moves past the last row. With RowCount 3 and Index 5, it
-        ' rewinds and then steps forward three times.
+        ' An Index at or past RowCount moves to the last row. With RowCount 3 and Index 5, it
+        ' rewinds and then steps forward twice.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

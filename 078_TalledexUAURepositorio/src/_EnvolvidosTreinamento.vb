@@ -628,11 +628,11 @@ End Class
 	''' MoveNext twice, ending on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or beyond RowCount walks past the last row, leaving the cursor at EOF. On an
-		' empty set the loop runs zero times.
+		' An Index at or beyond RowCount walks to the last row. On an empty set the loop runs zero
+		' times.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -1733,16 +1733,16 @@ Public MustInherit Class _EpcEpiAmbTrabFunc
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so
-    ''' every call costs Index moves. An Index at or beyond RowCount leaves the cursor past the last
+    ''' every call costs Index moves. An Index at or beyond RowCount leaves the cursor on the last
     ''' row. An Index at or below zero leaves it on the first row. With 3 rows, Item(1) lands on the
-    ''' second row, Item(3) and Item(7) end past the last row, and Item(-1) lands on the first row.
+    ''' second row, Item(3) and Item(7) end on the last row, and Item(-1) lands on the first row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            ' RowCount moves from the first row end one step beyond the last row.
-            For i As Integer = 0 To MyBase.RowCount - 1
+            ' RowCount - 1 moves from the first row end on the last row.
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -1095,13 +1095,13 @@ Public MustInherit Class _EquipProtecaoAmbTrab
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so each call costs up to RowCount
 	''' moves. With 5 rows: Index 2 lands on the third row, Index 0 or below on the first, and
-	''' Index 5 or more steps past the last row.
+	''' Index 5 or more steps to the last row.
 	''' </summary>
 	Public Sub [Item](ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 		   
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		   

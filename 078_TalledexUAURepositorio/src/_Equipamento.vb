@@ -550,14 +550,14 @@ Public MustInherit Class _Equipamento
     ''' <summary>
     ''' Positions the cursor on a zero-based row by rewinding and stepping forward, so the cost
     ''' grows with the index. With RowCount 3, Item(1) makes one MoveNext and lands on the
-    ''' second row, and Item(-2) rewinds to the first row. Item(7) makes three MoveNext calls
-    ''' from the first row, one step beyond the last row. With no rows loaded, only Rewind runs.
+    ''' second row, and Item(-2) rewinds to the first row. Item(7) makes two MoveNext calls from
+    ''' the first row, to the last row. With no rows loaded, only Rewind runs.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim I As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I = 0 To MyBase.RowCount - 1
+            For I = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

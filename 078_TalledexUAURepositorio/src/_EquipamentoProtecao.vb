@@ -1062,7 +1062,7 @@ Public MustInherit Class _EquipamentoProtecao
     ''' Positions the cursor by rewinding and then stepping Index times, so the cost grows with
     ''' Index. For example, with RowCount 5, Item(2) makes two MoveNext calls and lands on the
     ''' third row. Index 0 or a negative index leaves the cursor on the first row. Index 5 or
-    ''' more makes five MoveNext calls, one step past the last row.
+    ''' more makes four MoveNext calls, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
@@ -1077,7 +1077,7 @@ Public MustInherit Class _EquipamentoProtecao
             End If
         Else
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
         End If

@@ -828,15 +828,15 @@ Public MustInherit Class _EquipamentoProtecaoIndividual
     ''' <summary>
     ''' This positions the cursor by row number, counting from the row Rewind goes to. For example,
     ''' Index 2 with 5 rows makes two MoveNext calls and lands on the third row. Zero or a negative
-    ''' Index stays on the first row. Index 5 or more with 5 rows makes 5 MoveNext calls and ends
-    ''' past the last row.
+    ''' Index stays on the first row. Index 5 or more with 5 rows makes 4 MoveNext calls and ends
+    ''' on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -2141,12 +2141,12 @@ Public MustInherit Class _Estabelecimento
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each
     ''' call costs Index moves. Index 3 rewinds and calls MoveNext three times, landing on the
     ''' fourth row. Zero or a negative Index goes to the first row. An Index at or beyond
-    ''' RowCount steps RowCount times and ends past the last row.
+    ''' RowCount steps RowCount - 1 times and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

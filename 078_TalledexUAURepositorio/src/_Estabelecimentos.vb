@@ -1702,13 +1702,13 @@ Public MustInherit Class _Estabelecimentos
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. Index
     ''' 2 steps twice and lands on the third row. Index 0 or less stays on the first row. With
-    ''' RowCount 3, an Index of 3 or more steps three times and ends past the last row, at EOF.
+    ''' RowCount 3, an Index of 3 or more steps twice and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -355,7 +355,7 @@ Public MustInherit Class _EstabelecimentosObras
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -562,13 +562,13 @@ Public MustInherit Class _EstadoConservPat
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so each call costs Index MoveNext
     ''' calls. For example, Index 2 lands on the third row, and any Index at or past RowCount
-    ''' leaves the cursor after the last row.
+    ''' leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
 
-            For idx As Integer = 0 To Me.RowCount - 1
+            For idx As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

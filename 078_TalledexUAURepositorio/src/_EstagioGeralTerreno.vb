@@ -639,12 +639,12 @@ Public MustInherit Class _EstagioGeralTerreno
 Public Sub Item(Byval Index As Integer) 
 	Dim i As Integer
 
-	' An index at or past RowCount makes RowCount moves from the start. With RowCount 5 and
-	' index 7 that is five moves, which leaves the cursor past the last row rather than on it.
+	' An index at or past RowCount makes RowCount - 1 moves from the start. With RowCount 5
+	' and index 7 that is four moves, which leaves the cursor on the last row.
 	If Index >= Me.RowCount Then
 		Me.Rewind()
 
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 		Return

@@ -577,14 +577,14 @@ Public MustInherit Class _EstagioTerreno
 
     ''' <summary>
     ''' Positions the cursor by counting moves from the first row. An index at or below 0 stays
-    ''' on the first row. An index at or above RowCount moves RowCount times, one past the last
-    ''' row. With 5 rows, Item(2) makes two moves to the third row and Item(9) makes five moves.
+    ''' on the first row. An index at or above RowCount moves RowCount - 1 times, to the last
+    ''' row. With 5 rows, Item(2) makes two moves to the third row and Item(9) makes four moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

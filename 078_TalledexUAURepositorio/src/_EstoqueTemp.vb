@@ -1271,13 +1271,13 @@ Public MustInherit Class _EstoqueTemp
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or beyond RowCount is not an error. The loop makes one move per row, so the
-		' cursor ends one step past the last row instead of on it. With 5 rows and Index 7, it
-		' rewinds and moves 5 times.
+		' An index at or beyond RowCount is not an error. The loop makes one move per row after
+		' the first, so the cursor ends on the last row. With 5 rows and Index 7, it rewinds and
+		' moves 4 times.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

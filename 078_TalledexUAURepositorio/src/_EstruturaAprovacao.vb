@@ -966,15 +966,15 @@ Public MustInherit Class _EstruturaAprovacao
   ''' <summary>
   ''' Places the cursor on the zero-based row Index by rewinding and stepping forward, so the cost
   ''' grows with Index. An Index of zero or less leaves the cursor on the first row. An Index at or
-  ''' past RowCount steps RowCount times, which moves past the last row. With RowCount = 5, Index 3
-  ''' takes three MoveNext calls to reach the fourth row, and Index 7 takes five.
+  ''' past RowCount steps RowCount - 1 times, which moves to the last row. With RowCount = 5, Index
+  ''' 3 takes three MoveNext calls to reach the fourth row, and Index 7 takes four.
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
 
     If Index >= MyBase.RowCount Then
         Rewind
 
-        For I As Integer = 0 To MyBase.RowCount - 1
+        For I As Integer = 0 To MyBase.RowCount - 2
             MoveNext
         Next  '*** It is very slow for big numbers.
         Return

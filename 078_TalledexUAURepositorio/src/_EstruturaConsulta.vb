@@ -745,13 +745,13 @@ End Sub
 	''' third row.
 	''' </summary>
 	Public Overloads Sub Item( ByVal Index As Int32 )
-		' An index at or beyond RowCount moves once for every row, leaving the cursor past the
-		' last row instead of raising an error.
+		' An index at or beyond RowCount moves once for every row after the first, leaving the
+		' cursor on the last row instead of raising an error.
 		If Index >= Me.RowCount Then
 			
 			Me.Rewind()
 			Dim i As Integer = 0
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

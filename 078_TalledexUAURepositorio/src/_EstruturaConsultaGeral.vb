@@ -1846,13 +1846,13 @@ Public Class JoinClause
 	''' 0 or less stops at the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or beyond RowCount steps forward RowCount times from the rewound
-		' position, which leaves the cursor past the last row. With three rows, Item(5) calls
-		' MoveNext three times.
+		' An Index at or beyond RowCount steps forward RowCount - 1 times from the rewound
+		' position, which leaves the cursor on the last row. With three rows, Item(5) calls
+		' MoveNext twice.
 		If Index >= RowCount Then
 			Rewind()
 
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next i
 

@@ -523,11 +523,11 @@ Public MustInherit Class _EstruturaContrato
 	''' </summary>
 	Public Sub Item(Index as Integer)
 
-		' An index past the end moves RowCount times from the start, which leaves the cursor after
-		' the last row rather than on it.
+		' An index past the end moves RowCount - 1 times from the start, which leaves the cursor
+		' on the last row.
 		if Index >= Me.RowCount then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount -1
+			For i As Integer = 0 To Me.RowCount -2
 				Me.MoveNext()
 			Next
 			return

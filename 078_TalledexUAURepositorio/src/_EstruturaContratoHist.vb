@@ -1300,13 +1300,13 @@ Public MustInherit Class _EstruturaContratoHist
 	''' <summary>
 	''' Positions the cursor on the row at zero-based Index by rewinding and stepping forward. For
 	''' example, Index 3 rewinds and calls MoveNext three times, landing on the fourth row. An Index
-	''' of 0 or below lands on the first row. An Index equal to or above RowCount steps RowCount
-	''' times and so ends past the last row.
+	''' of 0 or below lands on the first row. An Index equal to or above RowCount steps RowCount - 1
+	''' times and so ends on the last row.
 	''' </summary>
 	Public  Sub Item(Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else If Index <= 0 Then

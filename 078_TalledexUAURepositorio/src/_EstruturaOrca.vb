@@ -1894,10 +1894,9 @@ End Class
 
            Me.Rewind()
 
-           ' Steps RowCount times from the first row, which leaves the cursor after the last row
-           ' rather than on it. With 5 rows and Index 9, this makes 5 moves and ends past the
-           ' fifth row.
-           For I As Int32 = 0 To Me.RowCount - 1
+           ' Steps RowCount - 1 times from the first row, which leaves the cursor on the last
+           ' row. With 5 rows and Index 9, this makes 4 moves and ends on the fifth row.
+           For I As Int32 = 0 To Me.RowCount - 2
                Me.MoveNext()
            Next
 

@@ -1297,13 +1297,13 @@ Next
                 
     Public Sub Item(ByVal Index As Integer)
 
-        ' With an Index at or beyond RowCount, the cursor is moved RowCount times from the
-        ' first row, which leaves it one position past the last row. With RowCount 5 and Index
-        ' 7, there are five MoveNext calls.
+        ' With an Index at or beyond RowCount, the cursor is moved RowCount - 1 times from the
+        ' first row, which leaves it on the last row. With RowCount 5 and Index 7, there are
+        ' four MoveNext calls.
         If Index >= me.RowCount Then
             Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

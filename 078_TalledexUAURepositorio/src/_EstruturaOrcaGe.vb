@@ -653,14 +653,13 @@ Public MustInherit Class _EstruturaOrcaGe
     ''' <summary>
     ''' Positions the cursor by rewinding and then stepping forward, so each call costs up to
     ''' Index steps. An Index of 0 or less leaves the cursor on the first row. An Index of
-    ''' RowCount or more steps RowCount times from the start, one step further than reaching the
-    ''' last row needs. With RowCount 5, Item(2) lands on the third row and Item(9) takes five
-    ''' steps.
+    ''' RowCount or more steps RowCount - 1 times from the start. With RowCount 5, Item(2) lands
+    ''' on the third row and Item(9) takes four steps.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

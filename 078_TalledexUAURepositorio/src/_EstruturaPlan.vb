@@ -506,13 +506,13 @@ Public MustInherit Class _EstruturaPlan
 	''' <summary>
 	''' Positions the cursor by walking from the first row, so the cost grows with Index. Index 3
 	''' rewinds and moves three times, landing on the fourth row. Zero or a negative value leaves
-	''' the cursor on the first row. An Index at or beyond RowCount moves RowCount times, which goes
-	''' past the last row.
+	''' the cursor on the first row. An Index at or beyond RowCount moves RowCount - 1 times, which
+	''' goes to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index > 0 Then

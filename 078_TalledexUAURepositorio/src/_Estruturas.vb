@@ -313,7 +313,7 @@ Public MustInherit Class _Estruturas
 	''' <summary>
 	''' Positions the current row by zero-based index by rewinding and stepping forward. Index 3
 	''' moves three times to reach the fourth row. An index of 0 or less stays on the first row. An
-	''' index of RowCount or more steps past the last row.
+	''' index of RowCount or more steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
@@ -321,8 +321,8 @@ Public MustInherit Class _Estruturas
 		'Is Index value >= record count?
 		If Index >= Me.RowCount Then
 			rewind()
-			' Moving RowCount times from the first row leaves the cursor past the last row.
-			For i = 0 To RowCount - 1
+			' Moving RowCount - 1 times from the first row leaves the cursor on the last row.
+			For i = 0 To RowCount - 2
 				movenext()
 			Next
 			Exit Sub

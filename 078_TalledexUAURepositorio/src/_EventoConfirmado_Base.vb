@@ -516,13 +516,13 @@ Partial Public MustInherit Class _EventoConfirmado
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. Index
     ''' 3 rewinds and then calls MoveNext three times, landing on the fourth row. Index at or above
-    ''' RowCount steps past the last row. Zero or a negative Index stays on the first row.
+    ''' RowCount steps to the last row. Zero or a negative Index stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
             Exit Sub

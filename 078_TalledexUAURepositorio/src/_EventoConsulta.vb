@@ -1069,12 +1069,12 @@ Public MustInherit Class _EventoConsulta
     ''' first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount moves RowCount times from the first row, which ends one
-        ' step past the last row. With RowCount 3, Item(5) moves three times.
+        ' An index at or past RowCount moves RowCount - 1 times from the first row, which ends
+        ' on the last row. With RowCount 3, Item(5) moves twice.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount -1
+            For i As Integer = 0 To Me.RowCount -2
                 Me.MoveNext()
             Next
 

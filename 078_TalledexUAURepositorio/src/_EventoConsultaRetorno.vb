@@ -476,11 +476,11 @@ Public MustInherit Class _EventoConsultaRetorno
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
     Dim i As Integer
-    ' Any index at or beyond RowCount steps RowCount times from the first row, the same as walking
-    ' past the last row. With 3 rows and Index 5 that is three MoveNext calls.
+    ' Any index at or beyond RowCount steps RowCount - 1 times from the first row, the same as
+    ' walking to the last row. With 3 rows and Index 5 that is two MoveNext calls.
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For i = 0 To Me.RowCount - 1
+      For i = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
       Exit Sub

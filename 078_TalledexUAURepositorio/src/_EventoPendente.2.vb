@@ -382,15 +382,15 @@ Partial Public MustInherit Class _EventoPendente
 	
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
-	''' Index of 0 or below stays on the first row. An Index of RowCount or more steps RowCount
-	''' times from the first row. For example, with RowCount 5, Index 2 rewinds and calls MoveNext
-	''' twice, landing on the third row.
+	''' Index of 0 or below stays on the first row. An Index of RowCount or more steps
+	''' RowCount - 1 times from the first row. For example, with RowCount 5, Index 2 rewinds and
+	''' calls MoveNext twice, landing on the third row.
 	''' </summary>
 	Public Sub Item(byval Index As Integer)
 		if Index >= Me.RowCount then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next i
 		elseif Index <= 0 Then

@@ -850,7 +850,8 @@ Public MustInherit Class _EventoREINF
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index.
 	''' With RowCount 3, Index 2 stops on the third row. Index 5, or any Index of 3 or more,
-	''' steps 3 times and ends at EOF. Index 0 or a negative Index stays on the first row.
+	''' steps 2 times and ends on the last row. Index 0 or a negative Index stays on the
+	''' first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -860,7 +861,7 @@ Public MustInherit Class _EventoREINF
 
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 

@@ -1050,13 +1050,13 @@ Public MustInherit Class _EventoREINFNotaFiscalEntrada
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An Index at or past RowCount moves RowCount times from the first row, which leaves the
-		' cursor after the last row rather than on it. Zero or a negative Index stays on the first
-		' row. Any other Index steps forward from the start, so Index 3 lands on the fourth row.
+		' An Index at or past RowCount moves RowCount - 1 times from the first row, which leaves
+		' the cursor on the last row. Zero or a negative Index stays on the first row. Any other
+		' Index steps forward from the start, so Index 3 lands on the fourth row.
 		' Every call rewinds first, so the cost grows with Index.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

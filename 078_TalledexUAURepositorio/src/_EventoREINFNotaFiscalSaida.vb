@@ -1125,13 +1125,13 @@ Public MustInherit Class _EventoREINFNotaFiscalSaida
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount steps forward RowCount times, one move more than
-        ' reaching the last row needs. With 10 rows, Item(25) makes ten moves.
+        ' An index at or past RowCount steps forward RowCount - 1 times. With 10 rows,
+        ' Item(25) makes nine moves.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

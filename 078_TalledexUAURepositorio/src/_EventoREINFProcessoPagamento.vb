@@ -1089,15 +1089,14 @@ Public MustInherit Class _EventoREINFProcessoPagamento
 
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so the
-	''' cost grows with Index. An Index at or past RowCount steps past the last row and leaves the
-	''' view at EOF. An Index of zero or less only rewinds. For example, with RowCount 3, Item(2)
-	''' rewinds and moves twice to reach the third row, and Item(5) moves three times and ends at
-	''' EOF.
+	''' cost grows with Index. An Index at or past RowCount steps to the last row. An Index of zero
+	''' or less only rewinds. For example, with RowCount 3, Item(2) rewinds and moves twice to
+	''' reach the third row, and Item(5) moves twice and ends on the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		if Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 to Me.RowCount - 1                
+            For i As Integer = 0 to Me.RowCount - 2                
                 Me.MoveNext()
             next              
             Return

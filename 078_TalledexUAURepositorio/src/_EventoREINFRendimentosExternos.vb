@@ -315,12 +315,12 @@ Public MustInherit Class _EventoREINFRendimentosExternos
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row, so the index is
     ''' zero-based. With RowCount 5: Index 2 lands on the third row, Index 0 or a negative index
-    ''' stays on the first row, and Index 5 or more moves 5 times and ends past the last row (EOF).
+    ''' stays on the first row, and Index 5 or more moves 4 times and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -396,14 +396,14 @@ Public MustInherit Class _EventoREINFTransfBco
 
 	''' <summary>
 	''' Positions the cursor by counting MoveNext calls from the first row. With RowCount = 3,
-	''' Index 2 makes two moves and lands on the third row. Index 3 or more moves past the last
-	''' row to EOF. Index 0 or negative stays on the first row.
+	''' Index 2 makes two moves and lands on the third row. Index 3 or more moves to the last
+	''' row. Index 0 or negative stays on the first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		Dim I as integer
 		if Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For I=0 To MyBase.RowCount - 1
+			For I=0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Elseif Index <=0 Then

@@ -424,14 +424,13 @@ Public MustInherit Class _EventoTotalizador
 	''' <summary>
 	''' Positions the cursor by walking forward from the first row. Index 0 or below leaves it on
 	''' the first row, and Index 2 moves twice to reach the third row. Index equal to or above
-	''' RowCount moves RowCount times, past the last row to EOF. Each call costs up to RowCount
-	''' moves.
+	''' RowCount moves RowCount - 1 times, to the last row. Each call costs up to RowCount moves.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -755,8 +755,8 @@ Public MustInherit Class _EventoWebhook
 	
     ''' <summary>
     ''' This positions the cursor by index. Index 2 rewinds and moves twice, landing on the third
-    ''' row. Index &lt;= 0 only rewinds. Index &gt;= RowCount rewinds and then moves RowCount times,
-    ''' stepping past the last row.
+    ''' row. Index &lt;= 0 only rewinds. Index &gt;= RowCount rewinds and then moves RowCount - 1
+    ''' times, stepping to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -764,7 +764,7 @@ Public MustInherit Class _EventoWebhook
 
         If Index >=  MyBase.RowCount Then
             MyBase.Rewind()
-            For x = 0 To MyBase.RowCount - 1
+            For x = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
 
             Next

@@ -840,13 +840,13 @@ Public MustInherit Class _Eventos
 	Public Sub Item( Index As Integer )
 		Dim i As Integer
 
-		' When Index is at or past RowCount, the cursor ends after RowCount moves from the first
-		' row. For example, with 3 rows, Item(5) rewinds and moves 3 times. Zero or a negative
-		' Index selects the first row. Otherwise Index is zero-based, so Item(2) moves twice and
-		' lands on the third row.
+		' When Index is at or past RowCount, the cursor ends after RowCount - 1 moves from the
+		' first row. For example, with 3 rows, Item(5) rewinds and moves 2 times. Zero or a
+		' negative Index selects the first row. Otherwise Index is zero-based, so Item(2) moves
+		' twice and lands on the third row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

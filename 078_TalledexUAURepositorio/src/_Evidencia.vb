@@ -754,14 +754,14 @@ Public MustInherit Class _Evidencia
 
 	''' <summary>
 	''' Moves the cursor by index from the first row. Index at or below 0 stays on the first
-	''' row. Index at or above RowCount makes RowCount moves, for example RowCount 3 and Index 5
-	''' gives 3 moves. Otherwise Index moves are made, for example Index 2 gives 2 moves,
-	''' landing on the third row.
+	''' row. Index at or above RowCount makes RowCount - 1 moves, for example RowCount 3 and
+	''' Index 5 gives 2 moves. Otherwise Index moves are made, for example Index 2 gives 2
+	''' moves, landing on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

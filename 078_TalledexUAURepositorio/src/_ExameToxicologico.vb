@@ -660,13 +660,13 @@ Public MustInherit Class _ExameToxicologico
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward; it
     ''' returns nothing. Index 0 or any negative value stays on the first row. Index 2 steps
-    ''' twice, to the third row. An Index at or past RowCount steps RowCount times and leaves
-    ''' the cursor past the last row.
+    ''' twice, to the third row. An Index at or past RowCount steps RowCount - 1 times and
+    ''' leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

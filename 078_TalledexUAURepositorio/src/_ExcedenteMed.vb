@@ -405,14 +405,14 @@ Public MustInherit Class _ExcedenteMed
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With
 ''' RowCount = 5, Item(2) makes two MoveNext calls and stops on the third row. Item(0) or
-''' any negative index stays on the first row. Item(5) or above makes five moves, which
-''' takes the cursor past the last row.
+''' any negative index stays on the first row. Item(5) or above makes four moves, which
+''' takes the cursor to the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

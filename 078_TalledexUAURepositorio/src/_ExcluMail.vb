@@ -456,11 +456,11 @@ Partial Public MustInherit Class _ExcluMail
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An Index past the end steps over every row and leaves the recordset at EOF. For
-		' example, with RowCount 3 and Index 5 it makes three MoveNext calls.
+		' An Index past the end steps to the last row and leaves the recordset there. For
+		' example, with RowCount 3 and Index 5 it makes two MoveNext calls.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -342,12 +342,12 @@ Public MustInherit Class _ExposicaoRiscoFunc
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or past RowCount rewinds and then moves RowCount times, which leaves the
-        ' cursor one position past the last row. For example, Index 5 with RowCount 3 gives three
-        ' moves from the first row.
+        ' An Index at or past RowCount rewinds and then moves RowCount - 1 times, which leaves
+        ' the cursor on the last row. For example, Index 5 with RowCount 3 gives two moves from
+        ' the first row.
         If Not (Index < MyBase.RowCount) Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Not (Index > 0) Then

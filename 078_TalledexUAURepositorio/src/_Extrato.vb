@@ -1712,13 +1712,13 @@ End Class
 	''' <summary>
 	''' Positions the cursor by counting MoveNext calls from the first row. Index 3 rewinds and then
 	''' moves three times, landing on the fourth row. Index 0 or below rewinds to the first row.
-	''' Index at or beyond RowCount moves past the last row.
+	''' Index at or beyond RowCount moves to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 			If (Index >= MyBase.RowCount) Then		
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount -1  
+				For i = 0 To MyBase.RowCount -2  
 					MyBase.MoveNext()
 				Next
 			ElseIf (Index <= 0) Then

@@ -235,11 +235,11 @@ Partial Public MustInherit Class _ExtratoAuditoria
         Dim i As Integer
 
         ' Index at or past RowCount takes the same path as Index = RowCount: the cursor steps
-        ' RowCount times from the first row. With RowCount 5 and Index 9 it moves 5 times, so
-        ' it lands past the last row rather than on it.
+        ' RowCount - 1 times from the first row. With RowCount 5 and Index 9 it moves 4
+        ' times, so it lands on the last row.
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

@@ -549,14 +549,14 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 3
 	''' gives three MoveNext calls from the first row, which lands on the fourth row. Zero or a
-	''' negative index stops on the first row. An index at or past RowCount steps RowCount times
-	''' and ends past the last row.
+	''' negative index stops on the first row. An index at or past RowCount steps RowCount - 1
+	''' times and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

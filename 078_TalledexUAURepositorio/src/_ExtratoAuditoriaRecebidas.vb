@@ -547,11 +547,11 @@ Public MustInherit Class _ExtratoAuditoriaRecebidas
 	''' name.
 	''' </summary>
 	Public Shadows Sub Item(ByVal Index As Integer)
-		' An index at or beyond RowCount moves RowCount times from the first row, which leaves the
-		' cursor past the last row (EOF).
+		' An index at or beyond RowCount moves RowCount - 1 times from the first row, which leaves
+		' the cursor on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

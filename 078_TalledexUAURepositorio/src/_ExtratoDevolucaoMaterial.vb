@@ -729,8 +729,7 @@ Public MustInherit Class _ExtratoDevolucaoMaterial
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For example,
 	''' with RowCount 3, Index 2 rewinds and steps twice to the third row. Zero or a negative Index
-	''' leaves the cursor on the first row, and an Index of RowCount or more steps past the last
-	''' row.
+	''' leaves the cursor on the first row, and an Index of RowCount or more steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		'Testa a integridade do index
@@ -753,14 +752,14 @@ Public MustInherit Class _ExtratoDevolucaoMaterial
 
 		Else
 
-			' Stepping RowCount times from the first row leaves the cursor after the last row.
+			' Stepping RowCount - 1 times from the first row leaves the cursor on the last row.
 			Dim i As Integer
 
 			'Fim do arquivo
 			MyBase.Rewind()
 
 			'Avanca registros
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 

@@ -522,11 +522,11 @@ Public MustInherit Class _FEstoque
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount takes RowCount steps from the first row, which leaves the
-        ' view past the last row.
+        ' An index at or past RowCount takes RowCount - 1 steps from the first row, which leaves
+        ' the view on the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
         Else

@@ -1353,12 +1353,12 @@ Public MustInherit Class _FVSUnidade
 	''' on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount steps RowCount times from the first row, which ends
-		' past the last row. For example, RowCount 3 and Index 7 make three moves and reach
-		' EOF.
+		' An index at or past RowCount steps RowCount - 1 times from the first row, which
+		' ends on the last row. For example, RowCount 3 and Index 7 make two moves and
+		' reach the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 			Exit Sub

@@ -1091,13 +1091,13 @@ Public MustInherit Class _FVSUnidadeEstrutura
         ''' <summary>
         ''' Moves the cursor to the row at a zero-based index by rewinding and stepping forward. An
         ''' index of zero or less leaves it on the first row. An index at or past RowCount steps
-        ''' RowCount times. For example, with 3 rows, Item(2) makes two moves to the third row, and
-        ''' Item(5) makes three moves and ends past the last row.
+        ''' RowCount - 1 times. For example, with 3 rows, Item(2) makes two moves to the third row,
+        ''' and Item(5) makes two moves and ends on the last row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
             If Index >= Me.RowCount Then
                 Me.Rewind()
-                For I As Integer = 0 To Me.RowCount - 1
+                For I As Integer = 0 To Me.RowCount - 2
                     Me.MoveNext()
                 Next
             ElseIf Index <= 0 Then

@@ -764,12 +764,12 @@ Partial Public MustInherit Class _FaixaAprovDepartamento
     Public Sub Item(ByVal Index As Integer)
         ' Moves the cursor to row Index, counting from 0. With 3 rows, Index 2 rewinds and
         ' moves twice to the third row. Index 0 or less stays on the first row. Index 3 or
-        ' more moves 3 times and leaves the cursor past the last row.
+        ' more moves 2 times and leaves the cursor on the last row.
         Dim i As Integer
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -392,11 +392,11 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index at or beyond RowCount walks RowCount steps from the start, one step past the
-        ' last row. With 5 rows and Index 7, MoveNext runs 5 times.
+        ' An index at or beyond RowCount walks RowCount - 1 steps from the start, to the last
+        ' row. With 5 rows and Index 7, MoveNext runs 4 times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MoveNext()
             Next
             Exit Sub

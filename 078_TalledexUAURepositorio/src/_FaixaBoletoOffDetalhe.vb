@@ -530,7 +530,7 @@ Public MustInherit Class _FaixaBoletoOffDetalhe
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each
     ''' call costs up to RowCount moves. With RowCount 5 and Index 7, it rewinds and then calls
-    ''' MoveNext 5 times, ending past the last row. A negative Index or 0 leaves it on the first
+    ''' MoveNext 4 times, ending on the last row. A negative Index or 0 leaves it on the first
     ''' row. Index 3 lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -538,7 +538,7 @@ Public MustInherit Class _FaixaBoletoOffDetalhe
         Dim I As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For I = 0 To Me.RowCount - 1
+            For I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -882,13 +882,13 @@ Public MustInherit Class _FatorLocalizacaoCrd
   
     ''' <summary>
     ''' Moves the cursor by rewinding and calling MoveNext Index times. Example: Index 3 lands on
-    ''' the fourth row. Index &lt;= 0 stays on the first row. Index &gt;= RowCount moves RowCount
-    ''' times, past the last row. The cost grows with Index on every call.
+    ''' the fourth row. Index &lt;= 0 stays on the first row. Index &gt;= RowCount moves
+    ''' RowCount - 1 times, to the last row. The cost grows with Index on every call.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= RowCount ) Then
             MyBase.Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -2701,12 +2701,12 @@ Public MustInherit Class _FechaApur
     ''' n(n-1)/2 moves in total. For 100 rows that is 4,950 MoveNext calls.
     ''' </summary>
     Public Sub Item(ByVal [Index] As Integer)
-        ' With Index at or beyond RowCount, the cursor steps RowCount times from the first row
-        ' and ends after the last row. For example, with 3 rows, Item(5) and Item(3) both
-        ' leave the cursor at EOF.
+        ' With Index at or beyond RowCount, the cursor steps RowCount - 1 times from the first
+        ' row and ends on the last row. For example, with 3 rows, Item(5) and Item(3) both
+        ' leave the cursor on the last row.
         If [Index] >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

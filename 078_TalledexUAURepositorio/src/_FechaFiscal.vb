@@ -525,14 +525,14 @@ Public MustInherit Class _FechaFiscal
     ''' <summary>
     ''' Positions the cursor by walking forward from Rewind, so the cost grows with Index. An
     ''' Index of 0 or less does only the Rewind. Index 2 makes two MoveNext calls and lands on
-    ''' the third row. An Index of RowCount or more moves RowCount times; for example, RowCount
-    ''' 3 and Index 7 give three moves.
+    ''' the third row. An Index of RowCount or more moves RowCount - 1 times; for example,
+    ''' RowCount 3 and Index 7 give two moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

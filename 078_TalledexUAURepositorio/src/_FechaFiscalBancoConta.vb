@@ -352,9 +352,9 @@ Public MustInherit Class _FechaFiscalBancoConta
     End Function
 	
 	''' <summary>
-	''' The index is zero-based. Anything at or past RowCount leaves the cursor after the last row
-	''' (EOF), and anything at or below zero goes to the first row. For example, Index 3 rewinds and
-	''' moves forward three times, landing on the fourth row.
+	''' The index is zero-based. Anything at or past RowCount leaves the cursor on the last row, and
+	''' anything at or below zero goes to the first row. For example, Index 3 rewinds and moves
+	''' forward three times, landing on the fourth row.
 	''' </summary>
 	Public   Sub Item(ByVal Index As Integer) 
 	
@@ -363,9 +363,9 @@ Public MustInherit Class _FechaFiscalBancoConta
 		
 			Dim i As Integer
 			Rewind()
-			' RowCount moves from the start pass the last row, so the cursor ends at EOF, not on
-			' the last record.
-			For i = 0 To (Me.RowCount - 1)
+			' RowCount - 1 moves from the start reach the last row, so the cursor ends on the
+			' last record.
+			For i = 0 To (Me.RowCount - 2)
 				MoveNext()
 			Next i
 			

@@ -406,12 +406,12 @@ Partial Public MustInherit Class _Ferias
     ''' Index. For example, Index 3 makes three MoveNext calls and lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps over every row, which leaves the cursor past the last
+        ' An index at or past RowCount steps over every row, which leaves the cursor on the last
         ' row rather than raising an error.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
             Return

@@ -775,12 +775,12 @@ Public MustInherit Class _FichaFunc
     Public Sub Item(ByVal Index as Int32)
         ' Moves by walking from the first row, so Index is zero-based. Example: Index 3 means
         ' Rewind then three MoveNext calls, which lands on the fourth row. Index >= RowCount walks
-        ' RowCount steps, past the last row. Index <= 0, negatives included, stops at the first
+        ' RowCount - 1 steps, to the last row. Index <= 0, negatives included, stops at the first
         ' row. Each call costs up to RowCount moves.
         If Index >= MyBase.RowCount Then
             Me.Rewind()
 
-            For i as Integer = 0 To MyBase.RowCount - 1
+            For i as Integer = 0 To MyBase.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

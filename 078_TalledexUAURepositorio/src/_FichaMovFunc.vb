@@ -461,14 +461,14 @@ Public MustInherit Class _FichaMovFunc
 
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. Index 0
-    ''' or below stays on the first row, and Index at or beyond RowCount steps RowCount times, past
-    ''' the last row. For example, with RowCount 3, Index 2 makes two moves to the third row.
+    ''' or below stays on the first row, and Index at or beyond RowCount steps RowCount - 1 times,
+    ''' to the last row. For example, with RowCount 3, Index 2 makes two moves to the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim row As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For row = 0 To Me.RowCount - 1
+            For row = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

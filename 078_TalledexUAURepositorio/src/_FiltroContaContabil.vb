@@ -1138,16 +1138,16 @@ Public MustInherit Class _FiltroContaContabil
 
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so each call costs Index moves.
-	''' An Index at or above RowCount steps RowCount times and ends one step past the last row.
-	''' Zero or a negative Index stays on the first row. With 3 rows, Index 2 gives the third
-	''' row and Index 5 ends past the end.
+	''' An Index at or above RowCount steps RowCount - 1 times and ends on the last row. Zero
+	''' or a negative Index stays on the first row. With 3 rows, Index 2 gives the third row
+	''' and Index 5 ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim index_file As Integer
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For index_file = 0 To Me.RowCount - 1
+			For index_file = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -503,16 +503,16 @@ Public MustInherit Class _Finalidade
 
        ''' <summary>
        ''' Moves to a row by rewinding and stepping forward, so the cost grows with Index. Index 0
-       ''' or below gives the first row. Index at or past RowCount steps RowCount times and ends
-       ''' after the last row. With 3 rows, Item(2) moves twice to the third row and Item(5) moves
-       ''' three times, past it.
+       ''' or below gives the first row. Index at or past RowCount steps RowCount - 1 times and
+       ''' ends on the last row. With 3 rows, Item(2) moves twice to the third row and Item(5)
+       ''' moves twice, also to it.
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)
            Dim i As Integer
 
            If Index >= MyBase.RowCount Then
                MyBase.Rewind()
-               For i = 0 To MyBase.RowCount - 1
+               For i = 0 To MyBase.RowCount - 2
                    MyBase.MoveNext()
                Next
            ElseIf Index <= 0 Then

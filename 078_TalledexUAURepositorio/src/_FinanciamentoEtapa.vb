@@ -2716,13 +2716,13 @@ Public MustInherit Class _FinanciamentoEtapa
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
-		' An index at or past RowCount rewinds and then steps RowCount times, leaving the cursor
-		' after the last row. With 3 rows and Index 5, it makes 3 moves.
+		' An index at or past RowCount rewinds and then steps RowCount - 1 times, leaving the
+		' cursor on the last row. With 3 rows and Index 5, it makes 2 moves.
 		If Index >= Me.RowCount Then
 		
 			Me.Rewind()
 
-			For ind As Integer = 0 To Me.RowCount - 1
+			For ind As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		

@@ -579,14 +579,14 @@ Public MustInherit Class _FixaFunc
     ''' <summary>
     ''' Positions the cursor by stepping forward from the first row. An index of zero or less
     ''' lands on the first row. With five rows, index 2 takes two MoveNext calls and lands on
-    ''' the third row. An index at or past RowCount takes RowCount steps, which leaves the
-    ''' cursor past the last row.
+    ''' the third row. An index at or past RowCount takes RowCount - 1 steps, which leaves
+    ''' the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -1020,13 +1020,13 @@ End Class
 	''' </summary>
 	Public Sub Item (ByVal Index as integer)
 		Dim i as Integer 
-		' This test runs first. An Index at or above RowCount steps once per row and so ends
-		' past the last row. With no rows, every Index takes this branch and the loop runs
-		' zero times.
+		' This test runs first. An Index at or above RowCount steps once per row after the
+		' first and so ends on the last row. With no rows, every Index takes this branch and
+		' the loop runs zero times.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i = 0 To RowCount - 1 Step 1
+			For i = 0 To RowCount - 2 Step 1
 				MyBase.MoveNext()
 			Next
 			

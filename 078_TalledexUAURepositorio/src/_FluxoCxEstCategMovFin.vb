@@ -665,14 +665,14 @@ Public MustInherit Class _FluxoCxEstCategMovFin
     ''' <summary>
     ''' This positions the cursor by zero-based index by rewinding and stepping forward. Index 0
     ''' or below gives the first row. Index 2 gives the third row after two MoveNext calls. An
-    ''' index of RowCount or more steps RowCount times from the first row, which leaves the
-    ''' cursor one step past the last row.
+    ''' index of RowCount or more steps RowCount - 1 times from the first row, which leaves the
+    ''' cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

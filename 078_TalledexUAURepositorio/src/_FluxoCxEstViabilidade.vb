@@ -346,12 +346,12 @@ Public MustInherit Class _FluxoCxEstViabilidade
 	''' Positions the cursor by rewinding and stepping forward, so each call costs Index moves from
 	''' the first row. Index 2 makes two MoveNext calls and lands on the third row. Zero or a
 	''' negative Index leaves the cursor on the first row. An Index at or beyond RowCount makes
-	''' RowCount moves, which carries the cursor past the last row.
+	''' RowCount - 1 moves, which carries the cursor to the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -434,11 +434,11 @@ Public MustInherit Class _FluxoCxLayout
     'MOVER O ponteiro corrente
     '***************
     Public Sub Item(ByVal Index As Integer)
-        ' Starting from the first row, this moves RowCount times and ends one step past the
-        ' last row, not on it.
+        ' Starting from the first row, this moves RowCount - 1 times and ends on the last
+        ' row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

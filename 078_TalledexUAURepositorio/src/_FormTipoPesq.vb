@@ -843,12 +843,13 @@ End Class
 
     Public Sub Item(ByVal Index As Integer)
 
-		' An `Index` at or past `RowCount` advances `RowCount` times from the start. An `Index` of
-		' 0 or less only rewinds. Otherwise the cursor moves `Index` times. With `RowCount` 3:
-		' `Index` 5 gives 3 moves, `Index` 2 gives 2 moves and `Index` -1 gives none.
+		' An `Index` at or past `RowCount` advances `RowCount` - 1 times from the start. An
+		' `Index` of 0 or less only rewinds. Otherwise the cursor moves `Index` times. With
+		' `RowCount` 3: `Index` 5 gives 2 moves, `Index` 2 gives 2 moves and `Index` -1 gives
+		' none.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

@@ -311,14 +311,14 @@ Inherits SqlClientEntity
 	''' <summary>
 	''' Moves to row Index counting from zero by rewinding and stepping forward, so each call
 	''' costs Index moves. Index 2 gives two MoveNext calls and lands on the third row. Zero or
-	''' negative stays on the first row. Any Index at or above RowCount steps RowCount times,
-	''' which is one step beyond the last row.
+	''' negative stays on the first row. Any Index at or above RowCount steps RowCount - 1
+	''' times, which reaches the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= MyBase.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				Me.MoveNext()
 			Next i
 			Return

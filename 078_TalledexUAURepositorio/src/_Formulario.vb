@@ -632,12 +632,12 @@ cmd.CommandText = String.Format( "INSERT INTO [{0}] ({1}) VALUES ({2})  ", Me.Qu
 	' Utility Functions
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or beyond RowCount moves RowCount steps from the first row. This leaves
-		' the cursor past the last row rather than on it.
+		' An index at or beyond RowCount moves RowCount - 1 steps from the first row. This
+		' leaves the cursor on the last row.
 		If (Index >= Me.RowCount()) Then
 			Dim i As Integer
 			Me.Rewind()
-			For i = 0 To Me.RowCount() - 1
+			For i = 0 To Me.RowCount() - 2
 				Me.MoveNext()
 			Next i
 			Exit Sub

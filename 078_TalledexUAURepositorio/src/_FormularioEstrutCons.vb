@@ -1146,7 +1146,7 @@ Public MustInherit Class _FormularioEstrutCons
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For example,
     ''' Index 3 rewinds and calls MoveNext three times. Zero or a negative index stays on the first
-    ''' row. An index at or past RowCount steps RowCount times from the first row.
+    ''' row. An index at or past RowCount steps RowCount - 1 times from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' This check runs before the lower bound, so an empty recordset (RowCount 0) takes this
@@ -1154,7 +1154,7 @@ Public MustInherit Class _FormularioEstrutCons
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next i
             Exit Sub

@@ -464,15 +464,15 @@ Public MustInherit Class _FormulariosUau
 
 	''' <summary>
 	''' Positions the cursor by stepping from the first row. Index &lt;= 0 selects the first
-	''' row. An Index at or beyond RowCount steps RowCount times, which leaves the cursor past
-	''' the last row. Example: with 3 rows, Index 2 takes two MoveNext calls and lands on the
-	''' third row; Index 5 takes three.
+	''' row. An Index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor
+	''' on the last row. Example: with 3 rows, Index 2 takes two MoveNext calls and lands on
+	''' the third row; Index 5 takes two.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 	If Index >= Me.RowCount Then
 		Me.Rewind
-		For i As Integer = 0 To Me.RowCount -1
+		For i As Integer = 0 To Me.RowCount -2
 			Me.MoveNext
 		Next
 

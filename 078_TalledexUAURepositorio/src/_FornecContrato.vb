@@ -521,14 +521,14 @@ End Property
     ''' <param name="Index">Parâmetro informado pelo usuário para definir o ponto de acesso</param> 
     Public Sub Item(ByVal Index As Integer)
       
-        ' For any Index at or past RowCount the cursor takes RowCount steps from the first
-        ' row, which leaves it beyond the last row rather than on it. For example, Index 15
-        ' with 10 rows makes 10 MoveNext calls.
+        ' For any Index at or past RowCount the cursor takes RowCount - 1 steps from the
+        ' first row, which leaves it on the last row. For example, Index 15 with 10 rows
+        ' makes 9 MoveNext calls.
         If Index >= MyBase.RowCount Then
         
             MyBase.Rewind()
             Dim i as Integer
-            For i=0 to MyBase.RowCount - 1
+            For i=0 to MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

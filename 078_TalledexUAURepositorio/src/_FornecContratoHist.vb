@@ -630,13 +630,14 @@ Public MustInherit Class _FornecContratoHist
 	''' <summary>
 	''' The cursor is positioned by rewinding and stepping forward, so the cost grows with
 	''' Index. An Index of 0 or less stays at the first row. An Index at or beyond RowCount
-	''' steps RowCount times. With 3 rows, Index 2 means two MoveNext calls from the start.
+	''' steps RowCount - 1 times. With 3 rows, Index 2 means two MoveNext calls from the
+	''' start.
 	''' </summary>
 	Public Sub Item( ByVal  Index As Int32)
 		If (Index >= RowCount) Then
 			Rewind
 			Dim i As Integer
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext
 			Next
 			Return

@@ -1332,15 +1332,15 @@ End Class
 		''' <summary>
 		''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
 		''' cost grows with Index. With RowCount = 5, Index 2 rewinds and steps twice to reach the
-		''' third row. Index 7 steps five times, which leaves the cursor after the last row. Index 0
-		''' or a negative value leaves it on the first row. With no rows, any Index only rewinds.
+		''' third row. Index 7 steps four times, which leaves the cursor on the last row. Index 0 or
+		''' a negative value leaves it on the first row. With no rows, any Index only rewinds.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 
 			If (Index >= Me.RowCount) Then
 					
 					Me.Rewind()
-					For i As Integer = 0 To RowCount - 1
+					For i As Integer = 0 To RowCount - 2
 						Me.MoveNext()
 					Next
 

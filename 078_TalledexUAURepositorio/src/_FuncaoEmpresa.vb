@@ -948,13 +948,13 @@ Public MustInherit Class _FuncaoEmpresa
 	''' <summary>
 	''' Moves to a zero-based Index, counted from the row Rewind leaves current. Index 0 or below
 	''' stays there, and Index 2 makes two MoveNext calls. An Index at or past RowCount makes
-	''' RowCount moves: RowCount 3 with Index 5 gives three moves, which from the first row passes
-	''' the last one.
+	''' RowCount - 1 moves: RowCount 3 with Index 5 gives two moves, which from the first row
+	''' reaches the last one.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 		If (Index >= RowCount) then
 			Rewind
-			For i As Integer = 0 To RowCount-1
+			For i As Integer = 0 To RowCount-2
 				MoveNext
 			Next
 		ElseIf (Index <= 0) then

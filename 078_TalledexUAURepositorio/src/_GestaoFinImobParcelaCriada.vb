@@ -3130,15 +3130,15 @@ Public MustInherit Class _GestaoFinImobParcelaCriada
     ''' <summary>
     ''' Moves to the row at the zero-based Index by rewinding and stepping forward Index times, so
     ''' the cost grows with Index. Zero or a negative index selects the first row. An index of
-    ''' RowCount or more steps RowCount times and leaves the cursor past the last row. With 5 rows,
-    ''' Item(2) rewinds and calls MoveNext twice, and Item(7) calls it 5 times.
+    ''' RowCount or more steps RowCount - 1 times and leaves the cursor on the last row. With 5
+    ''' rows, Item(2) rewinds and calls MoveNext twice, and Item(7) calls it 4 times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
 
 			MyBase.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -1725,8 +1725,8 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index 0 or
     ''' below lands on the first row. For example, Index 2 of 5 rows lands on the third row, which
-    ''' is zero-based. Index equal to or above RowCount steps RowCount times, one step past the last
-    ''' row, e.g. Index 7 with 5 rows.
+    ''' is zero-based. Index equal to or above RowCount steps RowCount - 1 times, to the last row,
+    ''' e.g. Index 7 with 5 rows.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -1735,7 +1735,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

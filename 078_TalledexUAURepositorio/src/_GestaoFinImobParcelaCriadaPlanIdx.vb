@@ -387,11 +387,11 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaPlanIdx
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount steps over every row, leaving the cursor past the last
-        ' one.
+        ' An index at or past RowCount steps over every row, leaving the cursor on the last
+        ' row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For gii As Integer = 0 To MyBase.RowCount - 1
+            For gii As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

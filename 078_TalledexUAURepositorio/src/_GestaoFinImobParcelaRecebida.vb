@@ -613,11 +613,11 @@ Public MustInherit Class _GestaoFinImobParcelaRecebida
 
         If Index >= Me.RowCount Then
 
-            ' An index at or past RowCount takes RowCount steps from the first row, leaving the
-            ' cursor past the last row. Example with 3 rows: Item(5) calls MoveNext 3 times, while
-            ' Item(2) calls it twice and stops on the third row.
+            ' An index at or past RowCount takes RowCount - 1 steps from the first row, leaving
+            ' the cursor on the last row. Example with 3 rows: Item(5) calls MoveNext 2 times,
+            ' while Item(2) calls it twice and stops on the third row.
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -565,15 +565,15 @@ Public MustInherit Class _GraficoConfig
 	''' <summary>
 	''' Moves to a row by zero-based index, always counting from the first row. For example, Index 2
 	''' calls MoveNext twice and lands on the third row. Zero or a negative index stays on the first
-	''' row. RowCount or more calls MoveNext RowCount times, which leaves the cursor past the last
-	''' row, at EOF.
+	''' row. RowCount or more calls MoveNext RowCount - 1 times, which leaves the cursor on the last
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

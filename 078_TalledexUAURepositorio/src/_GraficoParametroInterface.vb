@@ -1337,13 +1337,13 @@ Partial Public MustInherit Class _GraficoParametro
     ''' <summary>
     ''' Puts the cursor on zero-based row Index by rewinding and stepping forward, so every call
     ''' walks from the start. Index &lt;= 0 stops on the first row. Index &gt;= RowCount steps
-    ''' RowCount times, past the last row. Example: with RowCount 5, Index 2 moves twice to the
-    ''' third row, and Index 9 moves five times.
+    ''' RowCount - 1 times, to the last row. Example: with RowCount 5, Index 2 moves twice to
+    ''' the third row, and Index 9 moves four times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

@@ -401,13 +401,13 @@ Public MustInherit Class _GrauInstrucao
     
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward. Index 0 or below stays at the
-    ''' first position. An index at or past RowCount takes RowCount steps. Example with RowCount
-    ''' 3: Index 2 gives 2 MoveNext calls, and Index 5 gives 3.
+    ''' first position. An index at or past RowCount takes RowCount - 1 steps. Example with
+    ''' RowCount 3: Index 2 gives 2 MoveNext calls, and Index 5 gives 2.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

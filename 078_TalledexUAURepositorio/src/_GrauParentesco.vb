@@ -865,7 +865,7 @@ Public MustInherit Class _GrauParentesco
 		' An index at or beyond RowCount steps through every row instead of failing.
 		If Index >= RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 			Exit Sub

@@ -305,14 +305,14 @@ Public MustInherit Class _GrpProg
 
     #Region "Fetch By Position"
     ''' <summary>
-    ''' Index is clamped. Zero or negative gives the first row. RowCount or more moves past the last
-    ''' row; for example, 3 rows and Index 5 means Rewind plus 3 MoveNext, ending at EOF. Index 2 of
-    ''' 3 means two MoveNext, landing on the third row. The walk is linear in Index on every call.
+    ''' Index is clamped. Zero or negative gives the first row. RowCount or more moves to the last
+    ''' row; for example, 3 rows and Index 5 means Rewind plus 2 MoveNext. Index 2 of 3 means two
+    ''' MoveNext, landing on the third row. The walk is linear in Index on every call.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

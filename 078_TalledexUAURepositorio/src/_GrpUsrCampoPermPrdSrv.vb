@@ -332,14 +332,14 @@ Public MustInherit Class _GrpUsrCampoPermPrdSrv
     End Function
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
-    ''' at or above RowCount steps RowCount times, which ends past the last row. An Index of
+    ''' at or above RowCount steps RowCount - 1 times, which ends on the last row. An Index of
     ''' zero or less stays on the first row. With RowCount 3, Index 2 steps twice to the third
-    ''' row, and Index 7 steps three times and ends past the end.
+    ''' row, and Index 7 steps twice and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -906,8 +906,8 @@ Public MustInherit Class _GrupoExposicao
 
     ''' <summary>
     ''' Index is clamped rather than rejected. With RowCount 5, Index 2 rewinds and moves twice to
-    ''' the third row. Index 0 or less stays on the first row. Index 5 or more moves 5 times, ending
-    ''' past the last row.
+    ''' the third row. Index 0 or less stays on the first row. Index 5 or more moves 4 times, ending
+    ''' on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -917,7 +917,7 @@ Public MustInherit Class _GrupoExposicao
 
             MyBase.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next i
 

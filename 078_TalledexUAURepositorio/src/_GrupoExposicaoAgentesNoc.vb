@@ -923,13 +923,13 @@ Public MustInherit Class _GrupoExposicaoAgentesNoc
     ''' </summary>
     public Sub Item(byval Index as Integer)
 
-        ' An index at or beyond RowCount moves forward RowCount times from the first row, so
-        ' all such indexes land in the same place. With 10 rows, Index 10 and Index 25 both
-        ' make 10 MoveNext calls.
+        ' An index at or beyond RowCount moves forward RowCount - 1 times from the first
+        ' row, so all such indexes land in the same place. With 10 rows, Index 10 and Index
+        ' 25 both make 9 MoveNext calls.
         if Index >= MyBase.RowCount then
             MyBase.Rewind()
             dim i as integer
-            for i = 0 to (MyBase.RowCount - 1)
+            for i = 0 to (MyBase.RowCount - 2)
                 MyBase.MoveNext
             next
             exit sub

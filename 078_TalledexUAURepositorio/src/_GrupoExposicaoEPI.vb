@@ -482,11 +482,11 @@ End Function
 	''' Index 3 means Rewind plus three MoveNext calls, which lands on the fourth row.
 	''' </summary>
 	Public Sub Item (Index As Integer)
-		' For Index >= RowCount, it steps RowCount times from the first row and ends past the last
-		' row.
+		' For Index >= RowCount, it steps RowCount - 1 times from the first row and ends on the
+		' last row.
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

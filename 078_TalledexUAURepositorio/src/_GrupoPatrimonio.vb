@@ -585,12 +585,12 @@ Public MustInherit Class _GrupoPatrimonio
 	
     Public Sub Item( ByVal Index As Integer )
 
-        ' An index at or beyond RowCount moves RowCount times from the first row, and zero or a
-        ' negative index stays on the first row. Example: with 3 rows, Item(1) rewinds and moves
-        ' once, to the second row.
+        ' An index at or beyond RowCount moves RowCount - 1 times from the first row, and zero
+        ' or a negative index stays on the first row. Example: with 3 rows, Item(1) rewinds and
+        ' moves once, to the second row.
         If Index >= RowCount Then
             Rewind
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext
             Next
         ElseIf Index <= 0 Then

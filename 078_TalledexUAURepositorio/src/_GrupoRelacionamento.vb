@@ -857,14 +857,14 @@ End Class
 
   ' Generate Methods
   Public Sub Item(Index As Int32)
-    ' An index at or past RowCount moves once per row from the first row, ending after the last
-    ' row. Example: RowCount 3 and Index 5 give three MoveNext calls. With zero rows the loop does
-    ' not run and only Rewind happens.
+    ' An index at or past RowCount moves once per row after the first, ending on the last row.
+    ' Example: RowCount 3 and Index 5 give two MoveNext calls. With zero rows the loop does not
+    ' run and only Rewind happens.
     If Index >= Me.RowCount Then
       Me.Rewind()
 
       Dim i As Integer
-      For i = 0 To Me.RowCount-1
+      For i = 0 To Me.RowCount-2
         Me.MoveNext()
       Next
     Else

@@ -942,7 +942,7 @@ Public Overridable Property Codigo_cger As String
 
     ''' <summary>
     ''' Positions the cursor by walking from the first row. An Index at or above RowCount moves
-    ''' past the last row. An Index of zero or below stays on the first row. Index 2 means a
+    ''' to the last row. An Index of zero or below stays on the first row. Index 2 means a
     ''' rewind followed by two MoveNext calls, which lands on the third row. The cost grows with
     ''' Index, since every call starts from the first row.
     ''' </summary>
@@ -951,7 +951,7 @@ Public Overridable Property Codigo_cger As String
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

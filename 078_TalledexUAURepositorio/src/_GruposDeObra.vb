@@ -1318,14 +1318,14 @@ Public MustInherit Class _GruposDeObra
         ''' <summary>
         ''' Positions the cursor by stepping from the first row, since the recordset has no direct
         ''' index access. An Index of zero or less stays on the first row. An Index of RowCount or
-        ''' more makes RowCount moves, which leaves the cursor beyond the last row. For example,
+        ''' more makes RowCount - 1 moves, which leaves the cursor on the last row. For example,
         ''' with 5 rows, Item(3) rewinds and makes 3 moves, landing on the fourth row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
             Dim i As Integer
             If Index >= MyBase.RowCount Then
                 MyBase.Rewind()
-                For i = 0 To MyBase.RowCount - 1
+                For i = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
             Else

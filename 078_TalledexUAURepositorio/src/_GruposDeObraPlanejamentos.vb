@@ -633,11 +633,11 @@ Public MustInherit Class _GruposDeObraPlanejamentos
     ' Named Indexers -------------------------
     Public Sub Item(Index As Integer)
 
-        ' An index at or past RowCount rewinds and moves RowCount times, which leaves the cursor
-        ' past the last row.
+        ' An index at or past RowCount rewinds and moves RowCount - 1 times, which leaves the
+        ' cursor on the last row.
         If Index >= Me.RowCount Then
             MyBase.Rewind
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext
             Next
         ElseIf Index <= 0 Then

@@ -829,12 +829,11 @@ Public MustInherit Class _GruposDeUsuario
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index at or past RowCount steps once per row from the first row, which leaves the
-        ' cursor past the last row. For example, with 5 rows, Item(7) calls MoveNext five
-        ' times.
+        ' An index at or past RowCount steps once per row after the first, which leaves the
+        ' cursor on the last row. For example, with 5 rows, Item(7) calls MoveNext four times.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i=0 To MyBase.RowCount - 1
+            For i=0 To MyBase.RowCount - 2
             
                 MyBase.MoveNext()
 

@@ -1232,15 +1232,15 @@ Public MustInherit Class _Hierarquia
 
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with the index. An
-	''' index at or past RowCount steps RowCount times and ends past the last row. An index of zero
-	''' or less stays on the first row. For example, with 5 rows, Index 3 makes 3 MoveNext calls and
-	''' lands on the fourth row, and Index 7 makes 5 calls.
+	''' index at or past RowCount steps RowCount - 1 times and ends on the last row. An index of
+	''' zero or less stays on the first row. For example, with 5 rows, Index 3 makes 3 MoveNext
+	''' calls and lands on the fourth row, and Index 7 makes 4 calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -537,14 +537,14 @@ Public MustInherit Class _HierarquiaEstrutura
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index, for example Index 2 rewinds and then calls
     ''' MoveNext twice to reach the third row. Index 0 or below stays on the rewound row. Index at
-    ''' or above RowCount calls MoveNext RowCount times instead of Index times, so Index 10 with 3
-    ''' rows moves 3 times.
+    ''' or above RowCount calls MoveNext RowCount - 1 times instead of Index times, so Index 10
+    ''' with 3 rows moves 2 times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
          If Index >= MyBase.RowCount Then
             Me.Rewind()
-            for i as Integer = 0 To MyBase.RowCount - 1
+            for i as Integer = 0 To MyBase.RowCount - 2
                 Me.MoveNext()
             Next
             Return

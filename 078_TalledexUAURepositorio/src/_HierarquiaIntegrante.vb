@@ -337,10 +337,10 @@ Public MustInherit Class _HierarquiaIntegrante
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim incIndex As Integer
-		' An index at or past RowCount steps past the last row instead of raising an error.
+		' An index at or past RowCount steps to the last row instead of raising an error.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For incIndex = 0 To MyBase.RowCount - 1
+			For incIndex = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

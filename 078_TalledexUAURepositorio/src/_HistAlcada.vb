@@ -1174,16 +1174,16 @@ Public MustInherit Class _HistAlcada
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost
     ''' grows with Index. With RowCount 5, Item(2) lands on the third row and Item(-1) on the
-    ''' first. Item(5) or Item(9) makes five moves and ends one step past the last row.
+    ''' first. Item(5) or Item(9) makes four moves and ends on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
-        ' An index at or beyond the row count steps RowCount times, leaving the cursor past
-        ' the last row instead of raising an error.
+        ' An index at or beyond the row count steps RowCount - 1 times, leaving the cursor
+        ' on the last row instead of raising an error.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

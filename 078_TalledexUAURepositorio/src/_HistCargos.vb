@@ -1194,14 +1194,13 @@ Public MustInherit Class _HistCargos
     ''' <summary>
     ''' Positions the cursor at a zero-based row by rewinding and stepping forward, so each call
     ''' costs Index moves. With 5 rows, Index 2 takes two MoveNext calls and lands on the third row,
-    ''' and Index 7 takes five moves, ending after the last row. A zero or negative index only
-    ''' rewinds.
+    ''' and Index 7 takes four moves, ending on the last row. A zero or negative index only rewinds.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For x As Integer = 0 To MyBase.RowCount - 1
+            For x As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

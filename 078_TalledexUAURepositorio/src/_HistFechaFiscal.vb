@@ -781,16 +781,16 @@ Public MustInherit Class _HistFechaFiscal
     ''' <summary>
     ''' Positions the cursor by zero-based index, always counting forward from the first row. An
     ''' index of 0 or less rewinds to the first row. An index equal to or above RowCount moves
-    ''' RowCount times, leaving the cursor past the last row. Example: with 5 rows, Index 3 rewinds
-    ''' and calls MoveNext three times, landing on the fourth row. Index 9 calls MoveNext five
-    ''' times.
+    ''' RowCount - 1 times, leaving the cursor on the last row. Example: with 5 rows, Index 3
+    ''' rewinds and calls MoveNext three times, landing on the fourth row. Index 9 calls MoveNext
+    ''' four times.
     ''' </summary>
     Public Sub Item(Index As Integer)
 		
 		If Index >= MyBase.RowCount Then
 			
 			Me.Rewind()
-			For l As Integer = 0 To Me.RowCount - 1
+			For l As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			

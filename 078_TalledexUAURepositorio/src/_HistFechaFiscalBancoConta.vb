@@ -1276,14 +1276,14 @@ End Property
 
     ''' <summary>
     ''' This positions the cursor on the zero-based row Index. With RowCount 5, Index 2 gives two
-    ''' MoveNext calls, landing on the third row. Index 7 or any value of 5 or more makes five
-    ''' moves, going past the last row. Index 0 or a negative value stays on the first row.
+    ''' MoveNext calls, landing on the third row. Index 7 or any value of 5 or more makes four
+    ''' moves, going to the last row. Index 0 or a negative value stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -347,15 +347,15 @@ Partial Public MustInherit Class _HistFuncionario
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or past the end steps RowCount times from the start, which leaves the cursor
-        ' past the last row.
+        ' An Index at or past the end steps RowCount - 1 times from the start, which leaves the
+        ' cursor on the last row.
         If (Index >= Me.RowCount) Then
 
             Dim I As Integer
 
             Me.Rewind()
 
-            For I = 0 To Me.RowCount - 1
+            For I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -601,14 +601,15 @@ Protected Overrides Function GetInsertCommand() As UAUADODB.Command
     ''' <summary>
     ''' Positions the cursor by zero-based row index, always stepping from the first row. Index 2
     ''' makes two MoveNext calls and lands on the third row, and zero or a negative index goes to
-    ''' the first row. RowCount or more steps RowCount times, leaving the cursor past the last row.
+    ''' the first row. RowCount or more steps RowCount - 1 times, leaving the cursor on the last
+    ''' row.
     ''' Each call restarts from the top, so cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim x As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For x = 0 To Me.RowCount - 1
+            For x = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1644,13 +1644,13 @@ Public MustInherit Class _HistItensControleFisicoOrcamento
     ''' </summary>
     Public Sub Item(Index As Integer)
 
-        ' An index at or beyond the row count steps RowCount times from the first row and ends
-        ' past the last row (EOF). For example, with 3 rows and Index 5 it makes 3 moves.
+        ' An index at or beyond the row count steps RowCount - 1 times from the first row and
+        ' ends on the last row. For example, with 3 rows and Index 5 it makes 2 moves.
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
 
-            For loop0 As Integer = 0 To MyBase.RowCount - 1
+            For loop0 As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

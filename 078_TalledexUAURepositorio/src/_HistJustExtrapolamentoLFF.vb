@@ -651,14 +651,14 @@ Public MustInherit Class _HistJustExtrapolamentoLFF
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, using a zero-based Index. Index
     ''' 0 or any negative value leaves the cursor on the first row. Index 2 makes two MoveNext
-    ''' calls and lands on the third row. An Index of RowCount or more steps RowCount times from
-    ''' the start, which moves past the last row; with RowCount 3 and Index 5, three MoveNext
-    ''' calls leave the cursor after the third row.
+    ''' calls and lands on the third row. An Index of RowCount or more steps RowCount - 1 times
+    ''' from the start, which moves to the last row; with RowCount 3 and Index 5, two MoveNext
+    ''' calls leave the cursor on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

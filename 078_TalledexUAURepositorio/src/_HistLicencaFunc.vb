@@ -2200,11 +2200,11 @@ Public MustInherit Class _HistLicencaFunc
     ''' row and costs one MoveNext per position.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps over every row and leaves the cursor at EOF. For
-        ' example, with 3 rows Item(3) or Item(7) makes three MoveNext calls.
+        ' An index at or past RowCount steps over every row and leaves the cursor on the last
+        ' row. For example, with 3 rows Item(3) or Item(7) makes two MoveNext calls.
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -554,11 +554,11 @@ Public MustInherit Class _HistPat
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or past RowCount steps once per row from the start and ends past the last
+		' An index at or past RowCount steps once per row after the first and ends on the last
 		' row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -442,14 +442,14 @@ Inherits SqlClientEntity
 
 	''' <summary>
 	''' Positions the cursor by counting from the first row. Index 0 or below stays on the first
-	''' row. An index of RowCount or more moves RowCount steps, one past the last row. With 5 rows,
+	''' row. An index of RowCount or more moves RowCount - 1 steps, to the last row. With 5 rows,
 	''' Index 2 makes two moves and lands on the third row.
 	''' </summary>
 	Public Overloads Sub Item( ByVal Index as Integer )
 		Dim Counter as Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For Counter = 0 to MyBase.RowCount - 1
+			For Counter = 0 to MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1257,12 +1257,12 @@ End Class
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or past RowCount leaves the cursor after the last row, and zero or negative
+        ' An Index at or past RowCount leaves the cursor on the last row, and zero or negative
         ' selects the first row. Otherwise Index is zero-based: Index 2 rewinds and moves twice,
         ' landing on the third row. Every call walks from the start, so cost grows with Index.
         If Index >= Me.RowCount Then 
             Me.Rewind()
-            For i As int32 = 0 To Me.RowCount - 1
+            For i As int32 = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then 

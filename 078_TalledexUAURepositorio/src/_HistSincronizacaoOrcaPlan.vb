@@ -813,12 +813,12 @@ Public MustInherit Class _HistSincronizacaoOrcaPlan
 		Dim i As Integer
 
 		' An out-of-range index is clamped. With RowCount 3 and Index 5, the cursor rewinds
-		' and moves three times from the first row, ending past the last row. Index 0 or below
-		' leaves it on the first row.
+		' and moves twice from the first row, ending on the last row. Index 0 or below leaves
+		' it on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -619,13 +619,13 @@ Public MustInherit Class _HistStatusPerson
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and then stepping forward, so the cost
 	''' grows with Index. An Index of 0 or below stays on the first row. With RowCount 3, Index 2
-	''' calls MoveNext twice, and Index 5 calls it three times, one step beyond the last row.
+	''' calls MoveNext twice, and Index 5 calls it twice, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 
 		If Index >= RowCount Then
 			Me.Rewind()
-			For i as Integer = 0 To RowCount - 1
+			For i as Integer = 0 To RowCount - 2
 				Me.MoveNext
 			Next
 		ElseIf Index <= 0 Then

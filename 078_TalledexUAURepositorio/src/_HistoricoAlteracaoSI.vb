@@ -1549,13 +1549,13 @@ Public MustInherit Class _HistoricoAlteracaoSI
     ''' Positions the cursor by stepping forward from the first row, so each call costs up to
     ''' RowCount steps. An Index of 0 or below stays on the first row. Index 2 on five rows makes
     ''' two MoveNext calls and lands on the third row. An Index equal to or past RowCount makes
-    ''' RowCount calls, which steps past the last row.
+    ''' RowCount - 1 calls, which steps to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -497,13 +497,13 @@ Public MustInherit Class _HistoricoArquivoVinculado
     Public Sub Item(ByVal Index As Integer)
         Dim I As Integer
 
-        ' Stepping RowCount times from the start leaves the cursor past the last row, so reads
-        ' after this find EOF instead of raising an error here.
+        ' Stepping RowCount - 1 times from the start leaves the cursor on the last row instead
+        ' of raising an error here.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
 
-            For I = 0 To Me.RowCount - 1
+            For I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -461,7 +461,7 @@ Public MustInherit Class _HistoricoAtualizacoes
         'move para o ultimo item
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -921,17 +921,17 @@ Public MustInherit Class _HistoricoCargoEmpresa
     
 	''' <summary>
 	''' Positions the cursor by zero-based row index. An index at or past RowCount leaves the cursor
-	''' past the last row; an index of zero or less leaves it on the first row. For example, with 5
-	''' rows, Item(2) rewinds and moves twice, landing on the third row, while Item(7) moves five
-	''' times and ends at EOF.
+	''' on the last row; an index of zero or less leaves it on the first row. For example, with 5
+	''' rows, Item(2) rewinds and moves twice, landing on the third row, while Item(7) moves four
+	''' times and ends on the last row.
 	''' </summary>
 	Public Overloads Sub Item(ByVal Index As Integer)
 		If ((Index >=  MyBase.RowCount)) Then
 
 			MyBase.Rewind()
 
-			' RowCount moves from the first row step past the last row, so the cursor ends at EOF.
-			For i As Integer = 0 To MyBase.RowCount - 1
+			' RowCount - 1 moves from the first row step to the last row.
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 

@@ -598,11 +598,11 @@ Public MustInherit Class _HistoricoDVQ
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)
            Dim i As Integer
-           ' When Index is RowCount or more, the cursor steps RowCount times from the first row
-           ' and ends one past the last row instead of raising an error.
+           ' When Index is RowCount or more, the cursor steps RowCount - 1 times from the first
+           ' row and ends on the last row instead of raising an error.
            If Index >= Me.RowCount Then
                Me.Rewind()
-               Dim num As Integer = Me.RowCount - 1
+               Dim num As Integer = Me.RowCount - 2
                For i = 0 To num
                    Me.MoveNext()
                Next

@@ -628,15 +628,15 @@ Public MustInherit Class _HistoricoDtEntrega
     ''' <summary>
     ''' Positions the cursor by zero-based index, counting from the first row. An Index of 0 or
     ''' less rewinds to the first row. An Index of 2 steps twice and lands on the third row. An
-    ''' Index at or above RowCount steps RowCount times; with 3 rows, an Index of 7 calls
-    ''' MoveNext three times and ends past the last row.
+    ''' Index at or above RowCount steps RowCount - 1 times; with 3 rows, an Index of 7 calls
+    ''' MoveNext twice and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1513,12 +1513,12 @@ End Class
        ''' </summary>
        Public Sub Item(ByVal Index As Integer) 
    
-           ' An Index at or past RowCount rewinds and calls MoveNext once per row. That leaves
-           ' the cursor after the last row rather than on it. With 3 rows, Item(3) and Item(9)
-           ' both call MoveNext 3 times.
+           ' An Index at or past RowCount rewinds and calls MoveNext once per row after the
+           ' first. That leaves the cursor on the last row. With 3 rows, Item(3) and Item(9)
+           ' both call MoveNext 2 times.
            If Index >= MyBase.RowCount Then
                MyBase.Rewind()
-               For i As Integer = 0 To MyBase.RowCount - 1 Step 1
+               For i As Integer = 0 To MyBase.RowCount - 2 Step 1
                    MyBase.MoveNext()
                Next
            Else

@@ -484,13 +484,13 @@ Public MustInherit Class _HistoricoEntrega
 
    ''' <summary>
    ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With 5 rows,
-   ''' Item(3) makes three MoveNext calls and stops on the fourth row. Item(7) makes five calls and
-   ''' ends past the last row. Item(0) and any negative index stop on the first row.
+   ''' Item(3) makes three MoveNext calls and stops on the fourth row. Item(7) makes four calls and
+   ''' ends on the last row. Item(0) and any negative index stop on the first row.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer) 
    	If Index >= MyBase.RowCount Then
        	Me.Rewind()
-      	For i As Integer = 0 To MyBase.RowCount - 1
+      	For i As Integer = 0 To MyBase.RowCount - 2
       	 	Me.MoveNext()
 		Next
       	Exit Sub

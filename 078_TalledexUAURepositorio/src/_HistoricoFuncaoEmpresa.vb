@@ -1381,7 +1381,7 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
     ''' Positions the current row by rewinding and stepping forward, so each call costs up to
     ''' RowCount moves. Index is zero-based: with RowCount 5, Item(2) rewinds and moves twice,
     ''' landing on the third row. Zero or a negative Index stays on the first row. An Index of 5 or
-    ''' more rewinds and moves RowCount times.
+    ''' more rewinds and moves RowCount - 1 times.
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
 
@@ -1392,7 +1392,7 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -1246,15 +1246,15 @@ Public MustInherit Class _HistoricoItensSolicitacao
 
     ''' <summary>
     ''' Positions the cursor by zero-based index, starting from the first row each time. Negative or
-    ''' zero goes to the first row. An index at or past RowCount moves past the last row. Example:
-    ''' with 5 rows, Item(2) lands on the third row and Item(7) makes 5 moves and ends beyond the
-    ''' last row.
+    ''' zero goes to the first row. An index at or past RowCount moves to the last row. Example:
+    ''' with 5 rows, Item(2) lands on the third row and Item(7) makes 4 moves and ends on the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -2646,14 +2646,14 @@ Public MustInherit Class _HistoricoJornTrabEmp
 
     ''' <summary>
     ''' Moves the cursor to a zero-based index by rewinding and stepping forward, so the cost
-    ''' grows with the index. An index at or past RowCount steps RowCount times and leaves the
-    ''' cursor one past the last row: with 3 rows, Item(5) rewinds and moves 3 times. Item(2) on
-    ''' 3 rows rewinds and moves twice, onto the third row.
+    ''' grows with the index. An index at or past RowCount steps RowCount - 1 times and leaves
+    ''' the cursor on the last row: with 3 rows, Item(5) rewinds and moves 2 times. Item(2) on 3
+    ''' rows rewinds and moves twice, onto the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -493,11 +493,11 @@ Public MustInherit Class _HistoricoPadrao
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount moves RowCount times from the first row, which leaves the
-        ' cursor past the last row. Zero or negative indexes land on the first row.
+        ' An index at or past RowCount moves RowCount - 1 times from the first row, which leaves
+        ' the cursor on the last row. Zero or negative indexes land on the first row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -453,14 +453,14 @@ Public MustInherit Class _HistoricoPadrao_PersoCap
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. For example, Index 2
     ''' means two MoveNext calls and lands on the third row. Any Index of RowCount or more steps
-    ''' RowCount times, which leaves the cursor past the last row. Zero or a negative Index leaves
+    ''' RowCount - 1 times, which leaves the cursor on the last row. Zero or a negative Index leaves
     ''' it on the first row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -728,15 +728,14 @@ Partial Public MustInherit Class _HistoricoPrecoInsGeral
 
   ''' <summary>
   ''' Positions the cursor by counting MoveNext calls from the first row. An Index at or past
-  ''' RowCount ends one step after the last row, and zero or a negative Index stays on the first
-  ''' row. With RowCount 3, Item(2) makes 2 moves and lands on the third row, while Item(5) makes
-  ''' 3 moves.
+  ''' RowCount ends on the last row, and zero or a negative Index stays on the first row. With
+  ''' RowCount 3, Item(2) makes 2 moves and lands on the third row, while Item(5) makes 2 moves.
   ''' </summary>
   Public Sub Item(Index As Integer)
     Dim i As Integer
     If Index >= RowCount Then
         Me.Rewind()
-        For i = 0 To RowCount - 1
+        For i = 0 To RowCount - 2
           Me.MoveNext()
         Next
     Else

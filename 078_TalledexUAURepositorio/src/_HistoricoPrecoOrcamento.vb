@@ -519,12 +519,11 @@ Public MustInherit Class _HistoricoPrecoOrcamento
     ''' negative value stays on the first row. Index 2 steps twice and lands on the third row.
     ''' </summary>
     Public Sub Item(Index As Integer)
-        ' An Index at or beyond RowCount steps RowCount times, which is one step more than
-        ' reaching the last row needs. With RowCount 3 and Index 5 this is three steps. With
-        ' an empty set it is zero steps after the rewind.
+        ' An Index at or beyond RowCount steps RowCount - 1 times. With RowCount 3 and Index
+        ' 5 this is two steps. With an empty set it is zero steps after the rewind.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

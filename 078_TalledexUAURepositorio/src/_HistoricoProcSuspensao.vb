@@ -650,15 +650,15 @@ Public MustInherit Class _HistoricoProcSuspensao
 	''' <summary>
 	''' Moves the cursor to row Index, counting from zero, by rewinding and stepping forward, so
 	''' the cost grows with Index. An Index of 0 or less goes to the first row. An Index of
-	''' RowCount or more takes RowCount steps from the first row, ending past the last row. For
-	''' example, with 5 rows, Item(2) stops on the third row and Item(7) steps 5 times.
+	''' RowCount or more takes RowCount - 1 steps from the first row, ending on the last row.
+	''' For example, with 5 rows, Item(2) stops on the third row and Item(7) steps 4 times.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		Else

@@ -1102,18 +1102,18 @@ Public MustInherit Class _HistoricoProceSocial
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward one row
     ''' at a time, so the cost grows with Index. An Index of 0 or below gives the first row. An
-    ''' Index equal to or above RowCount steps RowCount times from the first row, which ends one
-    ''' step past the last row. Example: with 5 rows, Item(2) makes two MoveNext calls and lands
-    ''' on the third row; Item(9) makes five.
+    ''' Index equal to or above RowCount steps RowCount - 1 times from the first row, which ends
+    ''' on the last row. Example: with 5 rows, Item(2) makes two MoveNext calls and lands on the
+    ''' third row; Item(9) makes four.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         Dim i As Integer
 
-        ' An Index at or beyond the row count is stepped through in full rather than rejected.
+        ' An Index at or beyond the row count is stepped to the last row rather than rejected.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -587,13 +587,13 @@ Public MustInherit Class _HistoricoProcesso
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with the index. An
 	''' index of zero or below leaves the cursor on the first row. An index at or beyond
-	''' RowCount steps RowCount times from the first row.
+	''' RowCount steps RowCount - 1 times from the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Rewind()
 			Dim i As Integer = 0
-			Do While i < Me.RowCount
+			Do While i < Me.RowCount - 1
 				Me.MoveNext()
 				i = i + 1
 			Loop

@@ -499,13 +499,13 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past the row count makes RowCount moves from the first row and ends
-        ' past the last row instead of failing. For example, with 5 rows, Index 7 makes 5
+        ' An index at or past the row count makes RowCount - 1 moves from the first row and
+        ' ends on the last row instead of failing. For example, with 5 rows, Index 7 makes 4
         ' moves.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -593,12 +593,12 @@ Public MustInherit Class _HistoricoRotinasMntBD
 	''' <summary>
 	''' Positions by zero-based index: Rewind, then Index calls to MoveNext, so Index 2 steps
 	''' twice from the first row. Zero or negative stays at the start. Index at or past RowCount
-	''' steps RowCount times. Every call walks from the start, so the cost grows with Index.
+	''' steps RowCount - 1 times. Every call walks from the start, so the cost grows with Index.
 	''' </summary>
 	Public Sub Item( Index As Integer) 
 		If Index >= MyBase.RowCount Then 
 			Rewind()
-			For muz As Integer = 0 to MyBase.RowCount - 1
+			For muz As Integer = 0 to MyBase.RowCount - 2
 				MoveNext()
 			Next muz
 			Exit Sub

@@ -401,14 +401,14 @@ Public MustInherit Class _HorarioSemanaFixa
     ''' <summary>
     ''' This walks from the first row on every call, so the cost grows with Index. An Index of 0 or
     ''' below selects the first row. Index 3 rewinds and moves three times, landing on the fourth
-    ''' row. An Index of RowCount or more moves RowCount times and leaves the cursor past the last
-    ''' row.
+    ''' row. An Index of RowCount or more moves RowCount - 1 times and leaves the cursor on the
+    ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1200,14 +1200,13 @@ Public MustInherit Class _HorarioTrabalho
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index.
     ''' With RowCount 3: Index 1 gives Rewind plus one MoveNext, which is the second row. Index
-    ''' 0 or below stays on the first row. Index 5 steps three times, one past the last row's
-    ''' position.
+    ''' 0 or below stays on the first row. Index 5 steps twice, to the last row's position.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -1169,12 +1169,12 @@ Public MustInherit Class _InadimpEtapa
     ''' Moves the cursor by rewinding and stepping forward. The cost is linear in Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' Any Index at or beyond RowCount steps past the last row, which leaves the cursor
-        ' after the end. With no rows, RowCount is 0 and even Index 0 takes this branch, so it
-        ' only rewinds.
+        ' Any Index at or beyond RowCount steps to the last row, which leaves the cursor
+        ' there. With no rows, RowCount is 0 and even Index 0 takes this branch, so it only
+        ' rewinds.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For row As Integer = 0 To Me.RowCount - 1
+            For row As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

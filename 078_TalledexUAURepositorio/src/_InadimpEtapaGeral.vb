@@ -945,13 +945,13 @@ End Function
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 2
 ''' rewinds and calls MoveNext twice, landing on the third row. Zero or any negative value
-''' stays on the first row. Index &gt;= RowCount steps RowCount times, which moves past the
-''' last row.
+''' stays on the first row. Index &gt;= RowCount steps RowCount - 1 times, which moves to
+''' the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 If Index >= MyBase.RowCount Then
 MyBase.Rewind()
-For index2 As Integer = 0 To MyBase.RowCount - 1
+For index2 As Integer = 0 To MyBase.RowCount - 2
 	MyBase.MoveNext()
 Next
 ElseIf Index <= 0 Then

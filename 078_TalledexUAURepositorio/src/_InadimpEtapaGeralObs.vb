@@ -618,14 +618,14 @@ Public MustInherit Class _InadimpEtapaGeralObs
 
     ''' <summary>
     ''' Moves to a zero-based row by rewinding and stepping forward, so the cost grows with Index.
-    ''' With RowCount 3, Index 2 lands on the third row. Index 5 steps three times and ends past the
-    ''' last row, and any Index of zero or less stays on the first row.
+    ''' With RowCount 3, Index 2 lands on the third row. Index 5 steps twice and ends on the last
+    ''' row, and any Index of zero or less stays on the first row.
     ''' </summary>
     Public Sub Item(byVal Index As Integer)
       
 		If Index >= MyBase.RowCount Then
             MyBase.Rewind
-            For i As Integer = 0 To MyBase.RowCount - 1 Step 1
+            For i As Integer = 0 To MyBase.RowCount - 2 Step 1
               MyBase.MoveNext
             Next i
             Return

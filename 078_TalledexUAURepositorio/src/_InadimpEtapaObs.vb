@@ -326,13 +326,12 @@ Public MustInherit Class _InadimpEtapaObs
 #Region "Propriedade"
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' Index counts from zero. An index at or above RowCount steps RowCount times from the
-		' first row, one step past the last row. For example, with 3 rows and Index 5, it makes 3
-		' moves.
+		' Index counts from zero. An index at or above RowCount steps RowCount - 1 times from the
+		' first row, to the last row. For example, with 3 rows and Index 5, it makes 2 moves.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-				For i = 0 To Me.RowCount - 1
+				For i = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 		ElseIf Index <= 0 Then

@@ -543,8 +543,8 @@ Public MustInherit Class _InadimpRecup
     ''' <summary>
     ''' Moves the cursor by stepping from the first row, so the cost grows with Index. Index 3
     ''' means Rewind and then three MoveNext calls, which lands on the fourth row (zero-based
-    ''' index 3). Any Index at or above RowCount steps RowCount times from the start, which is
-    ''' past the last row. Zero or a negative Index stays on the first row.
+    ''' index 3). Any Index at or above RowCount steps RowCount - 1 times from the start,
+    ''' which reaches the last row. Zero or a negative Index stays on the first row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         ' This check comes before the Index <= 0 test. With RowCount = 0, any Index of zero or
@@ -552,7 +552,7 @@ Public MustInherit Class _InadimpRecup
         If Index >= Me.RowCount Then
             Dim pos As Integer
             Me.Rewind()
-            For pos = 0 To Me.RowCount - 1
+            For pos = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

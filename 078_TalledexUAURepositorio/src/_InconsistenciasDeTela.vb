@@ -272,13 +272,13 @@ Public MustInherit Class _InconsistenciasDeTela
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward Index times. Index 2 takes two
 	''' MoveNext calls and lands on the third row. Index 0 or less stays on the first row. Index at
-	''' or past RowCount steps RowCount times, one more than the last row needs.
+	''' or past RowCount steps RowCount - 1 times.
 	''' </summary>
 	Public Sub Item(Index As Int32)
 	    
         If(Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Int32 = 0 To Me.RowCount - 1
+            For i As Int32 = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next            
         ElseIf (Index <= 0) Then

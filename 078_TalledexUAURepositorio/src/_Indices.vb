@@ -610,15 +610,15 @@ Public MustInherit Class _Indices
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward, so
     ''' each call costs up to Index moves. Index &lt;= 0 lands on the first row, and Index &gt;=
-    ''' RowCount steps RowCount times, one step beyond the last row. With RowCount 3, Index 2
-    ''' makes two moves and stops on the third row, while Index 7 makes three moves and stops
-    ''' past the end.
+    ''' RowCount steps RowCount - 1 times, to the last row. With RowCount 3, Index 2 makes two
+    ''' moves and stops on the third row, while Index 7 makes two moves and stops on the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
 
-            For c As Integer = 0 To (MyBase.RowCount - 1)
+            For c As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

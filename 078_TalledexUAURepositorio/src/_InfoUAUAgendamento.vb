@@ -570,9 +570,9 @@ Public MustInherit Class _InfoUAUAgendamento
 
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row. An index of 0 or
-    ''' less goes to the first row. An index of RowCount or more moves RowCount times and ends
-    ''' past the last row. For example, with 3 rows, Item(2) rewinds and moves twice to reach
-    ''' the third row, while Item(5) rewinds and moves 3 times to reach EOF.
+    ''' less goes to the first row. An index of RowCount or more moves RowCount - 1 times and
+    ''' ends on the last row. For example, with 3 rows, Item(2) rewinds and moves twice to
+    ''' reach the third row, while Item(5) rewinds and moves 2 times to reach the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -582,7 +582,7 @@ Public MustInherit Class _InfoUAUAgendamento
             MyBase.Rewind()
 
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -397,12 +397,12 @@ End Sub
 	''' <summary>
 	''' Moves the cursor to a zero-based row. Index 0 or less stays on the first row. Index 3 on
 	''' a five-row set rewinds and advances three times to the fourth row. Index 5 or more
-	''' advances once per row, so the cursor ends past the last row.
+	''' advances once per row after the first, so the cursor ends on the last row.
 	''' </summary>
 	Public Sub Item(Byval Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -249,12 +249,12 @@ Public MustInherit Class _InfoUAUConsultaGeral
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount rewinds and then steps RowCount times. An index of zero
-        ' or less only rewinds. Otherwise it steps Index times, so Index 3 means Rewind
+        ' An index at or past RowCount rewinds and then steps RowCount - 1 times. An index of
+        ' zero or less only rewinds. Otherwise it steps Index times, so Index 3 means Rewind
         ' followed by three MoveNext calls.
         If Index >= RowCount Then
             Rewind()
-            For t As Integer = 0 To RowCount - 1
+            For t As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -484,13 +484,13 @@ Public MustInherit Class _InfoUAUEmail
 	''' <summary>
 	''' Positions the recordset by zero-based index, always counting from the start. With five
 	''' rows, Index 3 rewinds and moves forward three times, landing on the fourth row. Index 0
-	''' or any negative value stops at the first row. Index 5 or more moves forward RowCount
-	''' times, the same as an index one past the last row.
+	''' or any negative value stops at the first row. Index 5 or more moves forward
+	''' RowCount - 1 times, the same as an index one past the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Not (Index < Me.RowCount) Then
 			MyBase.Rewind()
-			For i As Integer = 0 To (Me.RowCount - 1)
+			For i As Integer = 0 To (Me.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 		ElseIf Not (Index > 0) Then

@@ -906,9 +906,9 @@ Public MustInherit Class _InfoUAUSMS
 
 	''' <summary>
 	''' Positions the recordset on a zero-based row. Index 0 or below leaves it on the first
-	''' row. Index at or past RowCount moves past the last row. With RowCount 3, Index 2 gives
-	''' Rewind and two MoveNext calls, landing on the third row. Index 5 gives Rewind and three
-	''' MoveNext calls, ending past the end.
+	''' row. Index at or past RowCount moves to the last row. With RowCount 3, Index 2 gives
+	''' Rewind and two MoveNext calls, landing on the third row. Index 5 gives Rewind and two
+	''' MoveNext calls, ending on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -926,7 +926,7 @@ Public MustInherit Class _InfoUAUSMS
 		End If
 
 		Rewind()
-		For i As Integer = 0 To RowCount - 1
+		For i As Integer = 0 To RowCount - 2
 			MoveNext()
 		Next
 	End Sub

@@ -1143,11 +1143,11 @@ Public MustInherit Class _InfoUAUSmtp
 	
 	Public Overloads Sub Item(Index As Integer)
 		Dim i As Integer
-		' An index at or past RowCount moves past the last row. For example, 3 rows and Index 5
-		' give three MoveNext calls from the rewound start.
+		' An index at or past RowCount moves to the last row. For example, 3 rows and Index 5
+		' give two MoveNext calls from the rewound start.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			Dim final As Integer = MyBase.RowCount - 1
+			Dim final As Integer = MyBase.RowCount - 2
 			For i = 0 to final step 1
 				MyBase.MoveNext
 			Next

@@ -294,11 +294,11 @@ Public MustInherit Class _InfoUAUTabDadosEmail : Inherits SqlClientEntity
 
     Public Sub Item(ByVal Index As Integer)
         Dim I As Integer
-        ' An index at or past RowCount moves RowCount times, which leaves the cursor after the
-        ' last row. Zero or a negative index rewinds to the first row.
+        ' An index at or past RowCount moves RowCount - 1 times, which leaves the cursor on
+        ' the last row. Zero or a negative index rewinds to the first row.
         If Index >= Me.RowCount Then
             Call Me.Rewind
-            For I = 0 To (Me.RowCount - 1)
+            For I = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next I
         ElseIf Index <= 0 Then

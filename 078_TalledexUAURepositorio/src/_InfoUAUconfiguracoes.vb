@@ -645,11 +645,11 @@ Public MustInherit Class _InfoUAUconfiguracoes
 
 
         ' Index is zero-based. An index at or past RowCount rewinds and then calls MoveNext
-        ' RowCount times; for 3 rows and Index 5 that is 3 moves from the first row. Index 0 or
-        ' below only rewinds, and Index 2 rewinds and moves twice.
+        ' RowCount - 1 times; for 3 rows and Index 5 that is 2 moves from the first row. Index
+        ' 0 or below only rewinds, and Index 2 rewinds and moves twice.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -563,14 +563,14 @@ Protected Overrides Function GetIdentityField() As String
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For example,
 ''' Index 2 takes two MoveNext calls from the first row and lands on the third row. Index 0 or
-''' below stays on the first row. Index at or past RowCount steps RowCount times, which goes one
-''' step beyond the last row.
+''' below stays on the first row. Index at or past RowCount steps RowCount - 1 times, which goes
+''' to the last row.
 ''' </summary>
 Sub Item(ByVal Index As Integer)
 	If Index >= Me.RowCount Then
        		Me.Rewind()
-       		' RowCount steps from the first row, one more than reaching the last row needs.
-       		For i As Integer = 0 To Me.RowCount - 1
+       		' RowCount - 1 steps from the first row.
+       		For i As Integer = 0 To Me.RowCount - 2
            			Me.MoveNext()
        		Next
    		ElseIf Index <= 0 Then

@@ -320,7 +320,7 @@ Public MustInherit Class _InsGeralCodigoBarra
     ''' <summary>
     ''' Moves to a zero-based row by rewinding and stepping forward. For example, with RowCount 5
     ''' and Index 2, MoveNext runs twice and lands on the third row. An Index of RowCount or more
-    ''' steps five times, past the last row. An Index of 0 or less stays on the first row.
+    ''' steps four times, to the last row. An Index of 0 or less stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim c As Integer
@@ -328,7 +328,7 @@ Public MustInherit Class _InsGeralCodigoBarra
         ' goes to the start.
         If (Index >= RowCount) Then
             Rewind()
-            For c = 0 To RowCount - 1
+            For c = 0 To RowCount - 2
                 MoveNext()
             Next c
             Exit Sub

@@ -1335,12 +1335,12 @@ Public MustInherit Class _InsVinculo
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index of RowCount or more calls MoveNext RowCount times from the start. For example,
-        ' with RowCount 3 and Index 5, three moves leave the cursor past the last row.
+        ' An Index of RowCount or more calls MoveNext RowCount - 1 times from the start. For
+        ' example, with RowCount 3 and Index 5, two moves leave the cursor on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -1139,12 +1139,11 @@ Public MustInherit Class _InsalubAposentFunc
 
 		' Positions are zero-based and counted from the first row after Rewind. Index 2 on a
 		' 5-row set moves twice and lands on the third row. An Index at or above RowCount
-		' moves RowCount times, which is one step more than reaching the last row. Zero or a
-		' negative Index stays on the first row.
+		' moves RowCount - 1 times. Zero or a negative Index stays on the first row.
 		If (Index >= Me.RowCount) Then 'Não Permiti ultrapassar o limite da Lista
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

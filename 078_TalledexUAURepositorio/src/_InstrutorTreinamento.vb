@@ -482,14 +482,14 @@ Public MustInherit Class _InstrutorTreinamento
 #Region "Where Clause"
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index, always starting again from the first row. An
-    ''' Index of 0 or less stays on the first row. An Index of RowCount or more moves RowCount
-    ''' times, past the last row. For example, Index 3 rewinds and moves three times, landing on the
+    ''' Index of 0 or less stays on the first row. An Index of RowCount or more moves RowCount - 1
+    ''' times, to the last row. For example, Index 3 rewinds and moves three times, landing on the
     ''' fourth row.
     ''' </summary>
     Public Sub [Item](ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For Row As Integer = 0 To (Me.RowCount - 1)
+            For Row As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
             Return

@@ -239,7 +239,7 @@ Partial Public MustInherit Class _InsumoCat
 			
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so each call costs up to RowCount
-	''' moves. An Index of 0 or less selects the first row. An Index of RowCount or more moves past
+	''' moves. An Index of 0 or less selects the first row. An Index of RowCount or more moves to
 	''' the last row. Otherwise Index moves are made, so Index 2 lands on the third row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
@@ -248,7 +248,7 @@ Partial Public MustInherit Class _InsumoCat
 			
 			MyBase.Rewind()
 			
-			For I = 0 To Me.RowCount - 1
+			For I = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next			
 		ElseIf (Index <= 0) Then

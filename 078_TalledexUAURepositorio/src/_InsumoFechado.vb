@@ -466,11 +466,11 @@ Public MustInherit Class _InsumoFechado
     ''' example, Index 2 means two MoveNext calls, which lands on the third row.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
-        ' When Index is at or beyond RowCount, the cursor steps RowCount times from the first
-        ' row, the same walk as Index = RowCount. This ends past the last row, not on it.
+        ' When Index is at or beyond RowCount, the cursor steps RowCount - 1 times from the
+        ' first row, the same walk as Index = RowCount. This ends on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For cont As Integer = 0 To RowCount - 1
+            For cont As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

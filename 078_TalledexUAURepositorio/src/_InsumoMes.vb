@@ -695,14 +695,14 @@ Public MustInherit Class _InsumoMes
 	''' <summary>
 	''' This moves the cursor to zero-based row Index by rewinding and stepping forward. For
 	''' example, Index 3 in 10 rows makes three MoveNext calls and lands on the fourth row. An Index
-	''' at or past RowCount steps RowCount times, which is one past the last row. Zero or a negative
+	''' at or past RowCount steps RowCount - 1 times, which reaches the last row. Zero or a negative
 	''' Index rewinds to the first row. Every call walks from the start.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For j As Integer = 0 To MyBase.RowCount - 1
+			For j As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -625,12 +625,12 @@ Public MustInherit Class _InsumoMesDesc
 
 		' Positions the cursor by stepping from the first row, zero-based. Index 2 calls MoveNext
 		' twice and lands on the third row. Zero or a negative index stays on the first row. An
-		' index of RowCount or more steps RowCount times, which moves past the last row.
+		' index of RowCount or more steps RowCount - 1 times, which moves to the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

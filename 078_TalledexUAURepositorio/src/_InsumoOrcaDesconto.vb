@@ -1176,13 +1176,13 @@ Public MustInherit Class _InsumoOrcaDesconto
     ''' <summary>
     ''' Positions the recordset by zero-based index, always starting from the position Rewind sets.
     ''' For example, with 10 rows, Index 3 takes three MoveNext calls and lands on the fourth row.
-    ''' Index 0 or any negative value stays at the start. Index 10 or more takes 10 MoveNext calls
-    ''' and ends past the last row.
+    ''' Index 0 or any negative value stays at the start. Index 10 or more takes 9 MoveNext calls
+    ''' and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind
-            For Counter As Integer = 0 To Me.RowCount - 1
+            For Counter As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext
             Next
         Else

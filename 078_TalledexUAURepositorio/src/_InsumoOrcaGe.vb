@@ -438,13 +438,13 @@ Public MustInherit Class _InsumoOrcaGe
 #Region "Position Methods"
     Public Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount makes RowCount moves from the rewound position, which
-		' leaves the cursor past the last row. With RowCount 3 and Index 5, three MoveNext calls
+		' An index at or past RowCount makes RowCount - 1 moves from the rewound position, which
+		' leaves the cursor on the last row. With RowCount 3 and Index 5, two MoveNext calls
 		' run.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim ctr As Integer = 0
-			For ctr = 0 To Me.RowCount - 1
+			For ctr = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			

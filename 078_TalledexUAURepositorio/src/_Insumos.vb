@@ -2016,9 +2016,9 @@ End Sub
 
 	''' <summary>
 	''' Positions the cursor by moving forward from the first row. Index &lt;= 0 stays on the first
-	''' row. Index &gt;= RowCount moves RowCount times and ends past the last row. Any other Index
+	''' row. Index &gt;= RowCount moves RowCount - 1 times and ends on the last row. Any other Index
 	''' moves Index times, so Index 3 lands on the fourth row. With no rows loaded, every Index only
-	''' rewinds, because the loop 0 To -1 does not run. Each call starts again from Rewind, so the
+	''' rewinds, because the loop 0 To -2 does not run. Each call starts again from Rewind, so the
 	''' cost grows with Index.
 	''' </summary>
 	Public Sub Item(Index as Integer)
@@ -2031,7 +2031,7 @@ End Sub
 
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -474,12 +474,11 @@ Partial Public MustInherit Class _InsumosGeral
         Return New String() {"Cod_ins"}
     End Function
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount takes RowCount moves from the first row, so the cursor
-        ' ends beyond the last row rather than on it. With 5 rows and Index 9, it makes five
-        ' moves.
+        ' An index at or past RowCount takes RowCount - 1 moves from the first row, so the
+        ' cursor ends on the last row. With 5 rows and Index 9, it makes four moves.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MoveNext()
             Next i
             Return

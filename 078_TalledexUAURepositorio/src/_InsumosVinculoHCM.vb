@@ -1366,13 +1366,13 @@ Public MustInherit Class _InsumosVinculoHCM
     ''' <summary>
     ''' This moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index
     ''' is zero based: with RowCount 5, Index 2 takes two MoveNext calls and lands on the third row.
-    ''' Any Index of 0 or less stays on the first row. An Index of 5 or more steps RowCount times,
-    ''' which leaves the cursor past the last row.
+    ''' Any Index of 0 or less stays on the first row. An Index of 5 or more steps RowCount - 1
+    ''' times, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Int32 = 0 To Me.RowCount - 1
+            For i As Int32 = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

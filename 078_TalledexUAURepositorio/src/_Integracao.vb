@@ -410,13 +410,13 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 	''' <summary>
 	''' Moves to a zero-based row by rewinding and stepping forward. With RowCount 5, Index 2 does 2
 	''' MoveNext calls and lands on the third row. Index 0 or any negative value stays on the first
-	''' row. Index 5 or more does 5 MoveNext calls, one step beyond reaching the last row. Each call
-	''' walks from the start, so the cost grows with Index.
+	''' row. Index 5 or more does 4 MoveNext calls, reaching the last row. Each call walks from the
+	''' start, so the cost grows with Index.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext
 			Next
 		ElseIf Index <= 0 Then

@@ -995,12 +995,12 @@ End Function
    	#Region "Append With"
 Public Sub Item(Index As Integer)
 
-	' Any Index at or past RowCount moves past the last row. Starting from the first row,
-	' RowCount calls to MoveNext leave the cursor at EOF.
+	' Any Index at or past RowCount moves to the last row. Starting from the first row,
+	' RowCount - 1 calls to MoveNext leave the cursor on the last row.
 	if  Index >= Me.RowCount Then
 		Me.Rewind()
 	
-		for i as Integer = 0 to Me.RowCount - 1
+		for i as Integer = 0 to Me.RowCount - 2
 			Me.MoveNext()
 		Next i
 		

@@ -838,14 +838,14 @@ Protected Overrides Function GetIdentityField() As String
 End Function
 ''' <summary>
 ''' Moves the cursor by rewinding and stepping Index times, so the cost grows with Index. An Index
-''' of zero or less lands on the first row. An Index at or beyond RowCount steps RowCount times,
-''' past the last row.
+''' of zero or less lands on the first row. An Index at or beyond RowCount steps RowCount - 1
+''' times, to the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 	If Index >= Me.RowCount Then
 		Me.Rewind()
 		Dim i As Integer
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 	ElseIf Index <= 0 Then

@@ -700,15 +700,15 @@ Public MustInherit Class _IntegracaoProcessoPagtoHCM
 
 		''' <summary>
 		''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
-		''' Index at or past RowCount leaves the cursor past the last row. Zero or a negative Index
+		''' Index at or past RowCount leaves the cursor on the last row. Zero or a negative Index
 		''' leaves it on the first row. With RowCount 5, Index 2 makes two MoveNext calls and lands
-		''' on the third row, and Index 9 makes five calls and ends past the last row.
+		''' on the third row, and Index 9 makes four calls and ends on the last row.
 		''' </summary>
 		Public Sub Item(Index As Integer)
 
 			If Not (Index < MyBase.RowCount) Then
 				MyBase.Rewind()
-				For i As Integer = 0 To MyBase.RowCount - 1
+				For i As Integer = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

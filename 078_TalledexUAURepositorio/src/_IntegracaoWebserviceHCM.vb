@@ -405,8 +405,8 @@ Public MustInherit Class _IntegracaoWebserviceHCM
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index, always counting from the first row. With
     ''' RowCount 5, Index 2 rewinds and moves twice, landing on the third row. Index 0 or any
-    ''' negative value stays on the first row. Index 5 or more moves five times and leaves the
-    ''' cursor after the last row. Each call costs up to RowCount moves.
+    ''' negative value stays on the first row. Index 5 or more moves four times and leaves the
+    ''' cursor on the last row. Each call costs up to RowCount moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -416,7 +416,7 @@ Public MustInherit Class _IntegracaoWebserviceHCM
 
             MyBase.Rewind()
 
-            For indice = 0 To MyBase.RowCount - 1
+            For indice = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

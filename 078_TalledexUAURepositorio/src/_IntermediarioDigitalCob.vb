@@ -1651,16 +1651,16 @@ Public MustInherit Class _IntermediarioDigitalCob
 
 	''' <summary>
 	''' This positions the current row by a zero-based index. An Index of 0 or below goes to the
-	''' first row, and an Index at or beyond RowCount moves past the last row. With 3 rows,
-	''' Index 2 gives two MoveNext calls and lands on the third row. Index 5 gives three calls
-	''' and ends past the end.
+	''' first row, and an Index at or beyond RowCount moves to the last row. With 3 rows, Index
+	''' 2 gives two MoveNext calls and lands on the third row. Index 5 gives two calls and ends
+	''' on the last row.
 	''' </summary>
 	Public Overloads Sub Item(Index As Integer)
 		' On an empty set RowCount is 0, so every Index takes this branch and the loop runs 0
-		' To -1, which means not at all.
+		' To -2, which means not at all.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			Dim count As Integer = MyBase.RowCount - 1
+			Dim count As Integer = MyBase.RowCount - 2
 			For i As Integer = 0 To count
 				MyBase.MoveNext()
 			Next

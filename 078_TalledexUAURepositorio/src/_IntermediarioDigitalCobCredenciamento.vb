@@ -570,14 +570,14 @@ Public MustInherit Class _IntermediarioDigitalCobCredenciamento
 
 	''' <summary>
 	''' Positions the current row by index from the first row. An Index of zero or less stays on
-	''' the first row. An Index at or beyond RowCount moves past the last row. For example, with
-	''' 3 rows, Index 2 lands on the third row and Index 5 ends past the end.
+	''' the first row. An Index at or beyond RowCount moves to the last row. For example, with 3
+	''' rows, Index 2 lands on the third row and Index 5 ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

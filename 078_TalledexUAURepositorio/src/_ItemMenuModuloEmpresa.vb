@@ -247,14 +247,14 @@ Public MustInherit Class _ItemMenuModuloEmpresa
 	''' <summary>
 	''' Moves to a zero-based row by rewinding and stepping forward. Index &lt;= 0 stays on the
 	''' first row. For 0 &lt; Index &lt; RowCount the loop runs Index times, so Index 2 lands on
-	''' the third row. Index &gt;= RowCount steps RowCount times, which leaves the cursor past
+	''' the third row. Index &gt;= RowCount steps RowCount - 1 times, which leaves the cursor on
 	''' the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		' MoveFirst
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For index2 As Integer = 0 To Me.RowCount -1
+			For index2 As Integer = 0 To Me.RowCount -2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

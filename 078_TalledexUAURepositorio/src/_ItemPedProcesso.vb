@@ -702,17 +702,17 @@ Public MustInherit Class _ItemPedProcesso
 
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. With
-	''' RowCount = 3, Index = 1 gives one MoveNext and the second row. Index = 5 gives three
-	''' MoveNext calls, which leaves the cursor past the last row. Negative and zero values land
+	''' RowCount = 3, Index = 1 gives one MoveNext and the second row. Index = 5 gives two
+	''' MoveNext calls, which leaves the cursor on the last row. Negative and zero values land
 	''' on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An index at or beyond RowCount steps RowCount times, which always ends past the last
-		' row.
+		' An index at or beyond RowCount steps RowCount - 1 times, which always ends on the
+		' last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

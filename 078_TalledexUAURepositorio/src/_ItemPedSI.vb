@@ -1397,9 +1397,9 @@ End Function
 
 	''' <summary>
 	''' This positions the cursor by moving from the first row, so the cost grows with Index. Index
-	''' &lt;= 0 gives the first row. Index &gt;= RowCount steps RowCount times and ends past the
+	''' &lt;= 0 gives the first row. Index &gt;= RowCount steps RowCount - 1 times and ends on the
 	''' last row. For example, with RowCount 3, Index 2 gives the third row, while Index 5 leaves
-	''' the cursor after row 3.
+	''' the cursor on row 3.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 		
@@ -1407,7 +1407,7 @@ End Function
 		
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

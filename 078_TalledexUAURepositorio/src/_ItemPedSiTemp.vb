@@ -1650,16 +1650,15 @@ Public MustInherit Class _ItemPedSiTemp
 #Region "Indexer"
     ''' <summary>
     ''' Positions the current row by walking from the start. An Index of zero or below stays on
-    ''' the first row. An Index at or past RowCount moves past the last row, so the view ends at
-    ''' EOF with no current row. For example, with five rows an Index of 2 rewinds and steps
-    ''' twice, landing on the third row. An Index of 9 steps five times and leaves no current
-    ''' row. Each call costs up to RowCount moves, so visiting every row this way takes
-    ''' quadratic time.
+    ''' the first row. An Index at or past RowCount moves to the last row. For example, with
+    ''' five rows an Index of 2 rewinds and steps twice, landing on the third row. An Index of 9
+    ''' steps four times and leaves the last row current. Each call costs up to RowCount moves,
+    ''' so visiting every row this way takes quadratic time.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To  MyBase.RowCount - 1
+            For i As Integer = 0 To  MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -1476,14 +1476,14 @@ Public MustInherit Class _ItemProcSI
     ''' <summary>
     ''' Moves the cursor to row Index, counting from 0, by rewinding and stepping forward. An Index
     ''' of 0 or below stays on the first row. With RowCount 3 and Index 2, two MoveNext calls reach
-    ''' the third row. An Index at or past RowCount steps RowCount times, which leaves the cursor
-    ''' past the last row.
+    ''' the third row. An Index at or past RowCount steps RowCount - 1 times, which leaves the
+    ''' cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1522,12 +1522,12 @@ Public MustInherit Class _ItemProcSIEstornoCusto
 	''' Positions the cursor by walking forward from the first row, so the cost grows with
 	''' Index. Index is zero-based. With RowCount 5, Index 2 rewinds and moves twice, to the
 	''' third row. Index 0 or any negative value stays on the first row. Index 5 or more moves
-	''' five times and ends past the last row.
+	''' four times and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As integer)
 		If (Index >= MyBase.RowCount) Then
 			Me.Rewind()
-			For intRowCount As Integer = 0 To MyBase.RowCount - 1
+			For intRowCount As Integer = 0 To MyBase.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

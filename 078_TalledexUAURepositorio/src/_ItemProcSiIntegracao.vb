@@ -1169,12 +1169,12 @@ Public MustInherit Class _ItemProcSiIntegracao : Inherits SqlClientEntity
 
         Dim i As Integer
 
-        ' An Index at or beyond RowCount moves RowCount times from the first row, which leaves
-        ' the cursor past the last row. Example: with 5 rows, Item(5) and Item(7) both end
-        ' past the fifth row.
+        ' An Index at or beyond RowCount moves RowCount - 1 times from the first row, which
+        ' leaves the cursor on the last row. Example: with 5 rows, Item(5) and Item(7) both
+        ' end on the fifth row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 Call MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -458,14 +458,14 @@ Public MustInherit Class _ItensContEstPl
 
     ''' <summary>
     ''' Moves the cursor by rewinding and then stepping forward, so the cost grows with Index. Zero
-    ''' or negative selects the first row. Index &gt;= RowCount steps RowCount times from the start,
-    ''' which moves past the last row. Example: RowCount 5, Index 2 gives two MoveNext calls and
-    ''' lands on the third row. Index 9 gives five calls.
+    ''' or negative selects the first row. Index &gt;= RowCount steps RowCount - 1 times from the
+    ''' start, which moves to the last row. Example: RowCount 5, Index 2 gives two MoveNext calls
+    ''' and lands on the third row. Index 9 gives four calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

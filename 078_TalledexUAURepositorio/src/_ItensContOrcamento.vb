@@ -893,17 +893,16 @@ Public MustInherit Class _ItensContOrcamento
 	''' <summary>
 	''' Moves the recordset cursor to row Index, counting from zero, by rewinding and stepping
 	''' forward. For example, with RowCount 3 and Index 2 it makes two MoveNext calls and stops on
-	''' the third row. Any Index at or above RowCount makes RowCount moves and leaves the cursor
-	''' past the last row. Index 0 or below leaves it on the first row.
+	''' the third row. Any Index at or above RowCount makes RowCount - 1 moves and leaves the
+	''' cursor on the last row. Index 0 or below leaves it on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		Dim i As Integer
-		' With RowCount 3 and Index 5, the loop runs three times, so the cursor ends at EOF and
-		' not on a row.
+		' With RowCount 3 and Index 5, the loop runs twice, so the cursor ends on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -446,13 +446,13 @@ Public MustInherit Class _ItensContPl
 
     Public Sub Item(ByVal Index As Integer)
         ' Index is zero-based and clamped. With RowCount 3: Index 5 rewinds and calls MoveNext
-        ' three times, leaving the cursor past the last row; Index -1 or 0 stays on the first
-        ' row; Index 2 calls MoveNext twice and lands on the third row. An empty set takes
-        ' this branch and does only the Rewind. Each call walks from the start, so the cost
-        ' grows with Index.
+        ' twice, leaving the cursor on the last row; Index -1 or 0 stays on the first row;
+        ' Index 2 calls MoveNext twice and lands on the third row. An empty set takes this
+        ' branch and does only the Rewind. Each call walks from the start, so the cost grows
+        ' with Index.
         If Index >= Me.RowCount Then
             Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1167,16 +1167,16 @@ Public MustInherit Class _ItensContSi
 	
 	''' <summary>
 	''' Positions the cursor by walking forward from the first row, so the cost grows with Index. An
-	''' Index at or above RowCount walks RowCount steps and ends one step past the last row. An
-	''' Index of zero or below stays on the first row. Example: with 5 rows, Item(3) rewinds and
-	''' moves 3 times to the fourth row, while Item(7) moves 5 times and ends past the end.
+	''' Index at or above RowCount walks RowCount - 1 steps and ends on the last row. An Index of
+	''' zero or below stays on the first row. Example: with 5 rows, Item(3) rewinds and moves 3
+	''' times to the fourth row, while Item(7) moves 4 times and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' Calling MoveNext RowCount times from the first row leaves the cursor after the last
-            ' row, not on it.
-            For DeslocarAte_UltimaPosicao As Integer = 0 To Me.RowCount - 1
+            ' Calling MoveNext RowCount - 1 times from the first row leaves the cursor on the
+            ' last row.
+            For DeslocarAte_UltimaPosicao As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

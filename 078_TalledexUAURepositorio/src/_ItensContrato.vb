@@ -1264,16 +1264,16 @@ Inherits SqlClientEntity
 		
 		''' <summary>
 		''' Moves the cursor by rewinding and then stepping forward. Index &lt;= 0 lands on the
-		''' first row. Index &gt;= RowCount steps RowCount times, which leaves the cursor past the
-		''' last row. Example with 5 rows: Item(3) rewinds and moves 3 times to the fourth row,
-		''' Item(9) moves 5 times and ends past the end, and Item(-1) stays on the first row. Each
-		''' call costs up to RowCount moves.
+		''' first row. Index &gt;= RowCount steps RowCount - 1 times, which leaves the cursor on
+		''' the last row. Example with 5 rows: Item(3) rewinds and moves 3 times to the fourth
+		''' row, Item(9) moves 4 times and ends on the last row, and Item(-1) stays on the first
+		''' row. Each call costs up to RowCount moves.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 		
 				If Index >= MyBase.RowCount Then
 					Me.Rewind()
-					For i As Integer = 0 To MyBase.RowCount-1
+					For i As Integer = 0 To MyBase.RowCount-2
 						MyBase.MoveNext()
 					Next
 

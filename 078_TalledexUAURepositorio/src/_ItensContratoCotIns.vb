@@ -1256,7 +1256,7 @@ Public MustInherit Class _ItensContratoCotIns
 	''' <summary>
 	''' Moves the cursor to the row at a zero-based position. Index 3 rewinds and steps forward
 	''' three times, onto the fourth row. Zero or a negative index stays on the first row. An index
-	''' at or beyond RowCount steps RowCount times, which leaves the cursor after the last row.
+	''' at or beyond RowCount steps RowCount - 1 times, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -1264,7 +1264,7 @@ Public MustInherit Class _ItensContratoCotIns
 			
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 

@@ -677,12 +677,12 @@ Public MustInherit Class _ItensContratoHist
   Public Sub Item(Index As Integer) 
         Dim i As Integer 
 
-        ' An index at or past the row count moves past the last row. For example, with RowCount 3
-        ' and Index 5, the cursor rewinds and moves 3 times.
+        ' An index at or past the row count moves to the last row. For example, with RowCount 3
+        ' and Index 5, the cursor rewinds and moves 2 times.
         If Index >= MyBase.RowCount
 
             MyBase.Rewind() 
-            For i = 0 to MyBase.RowCount - 1 Step 1
+            For i = 0 to MyBase.RowCount - 2 Step 1
                 MyBase.MoveNext() 
             Next i 
             return 

@@ -553,11 +553,11 @@ Public MustInherit Class _ItensContratoVinculo
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount moves RowCount times from the first row. For example,
-        ' RowCount 3 gives three moves and ends at EOF, after the last row, not on it.
+        ' An index at or past RowCount moves RowCount - 1 times from the first row. For
+        ' example, RowCount 3 gives two moves, to the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            Dim i As Integer = Me.RowCount - 1
+            Dim i As Integer = Me.RowCount - 2
             While i > -1
                 Me.MoveNext()
                 i = i - 1

@@ -1683,11 +1683,11 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 
 	Public Shadows Sub Item (ByVal Index as Int32)
 
-		' Any index at or past RowCount rewinds and then calls MoveNext RowCount times, which
-		' walks off the end of the rows. Indexes of zero or below stay on the first row.
+		' Any index at or past RowCount rewinds and then calls MoveNext RowCount - 1 times,
+		' which stops on the last row. Indexes of zero or below stay on the first row.
 		If Index >= Me.RowCount Then
 			Call Me.Rewind()
-			For i As Int32 = 0 To (Me.RowCount-1) STEP +1
+			For i As Int32 = 0 To (Me.RowCount-2) STEP +1
 				Call Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -2258,15 +2258,15 @@ Public MustInherit Class _ItensCotComparativos_temp
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
     ''' grows with Index. An Index of zero or less gives the first row. An Index at or past RowCount
-    ''' steps RowCount times and leaves the cursor after the last row; for example, RowCount 3 and
-    ''' Index 5 make three MoveNext calls.
+    ''' steps RowCount - 1 times and leaves the cursor on the last row; for example, RowCount 3 and
+    ''' Index 5 make two MoveNext calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -261,13 +261,13 @@ Public MustInherit Class _ItensCotPrecoMeta
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
 	''' of 0 or below stays on the first row, and Index 2 steps twice to reach the third row. An
-	''' Index at or beyond RowCount steps RowCount times, which leaves the cursor past the last
-	''' row.
+	''' Index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= RowCount then
 			Call Me.Rewind()
-			For i As Integer = 0 To RowCount-1
+			For i As Integer = 0 To RowCount-2
 				Call Me.MoveNext()
 			Next
 		ElseIf Not Index>0 then

@@ -65,16 +65,16 @@ Partial Public MustInherit Class _ItensCotServ_temp
 
 	    ''' <summary>
 	    ''' Positions the cursor by counting moves from the first row. Index 3 makes three MoveNext
-	    ''' calls and lands on the fourth row. An index of RowCount or more moves RowCount times,
-	    ''' which leaves the cursor past the last row. Zero or a negative index stays on the first
-	    ''' row.
+	    ''' calls and lands on the fourth row. An index of RowCount or more moves RowCount - 1
+	    ''' times, which leaves the cursor on the last row. Zero or a negative index stays on the
+	    ''' first row.
 	    ''' </summary>
 	    Public Sub Item(ByVal Index As Int32)
 
 		Dim i As Int32
 		If Index >= Me.RowCount Then
 		    Me.Rewind()
-		    For i = 0 To Me.RowCount - 1
+		    For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		    Next
 		ElseIf Index <= 0 Then

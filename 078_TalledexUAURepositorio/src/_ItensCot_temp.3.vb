@@ -334,16 +334,16 @@ Partial Public MustInherit Class _ItensCot_temp
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For
     ''' example, with RowCount 3 and Index 2, it rewinds and calls MoveNext twice, landing on
     ''' the third row. Any Index at or past RowCount steps over every row and leaves the cursor
-    ''' past the last one, so no row is current. An Index of zero or below just rewinds to the
-    ''' first row.
+    ''' on the last one, so the last row is current. An Index of zero or below just rewinds to
+    ''' the first row.
     ''' </summary>
     Public Sub Item(ByVal [Index] As Integer)
         Dim i As Integer
         ' This check must run before the normal loop. With Index 5 and three rows, the cursor
-        ' stops after three MoveNext calls instead of five.
+        ' stops after two MoveNext calls instead of five.
         If Index >= MyBase.RowCount() Then
             Me.Rewind()
-            For i = 0 To MyBase.RowCount() - 1
+            For i = 0 To MyBase.RowCount() - 2
 
                 MoveNext()
 

@@ -457,16 +457,16 @@ Public MustInherit Class _ItensCotaNet_temp
     ''' <summary>
     ''' Moves the cursor to a zero-based position by rewinding and stepping forward. With 5
     ''' rows, Index 3 makes three MoveNext calls and lands on the fourth row. Index 0 or any
-    ''' negative value stays on the first row. Index 5 or more makes five calls, one past the
-    ''' last row.
+    ''' negative value stays on the first row. Index 5 or more makes four calls, to the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             Me.Rewind()
 
-            ' Steps RowCount times from the first row, so the cursor ends past the last row
-            ' rather than on it.
-            For i As Integer = 0 To (MyBase.RowCount() - 1)
+            ' Steps RowCount - 1 times from the first row, so the cursor ends on the last
+            ' row.
+            For i As Integer = 0 To (MyBase.RowCount() - 2)
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

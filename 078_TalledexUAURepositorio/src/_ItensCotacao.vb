@@ -797,11 +797,11 @@ Public MustInherit Class _ItensCotacao
 	Public Sub Item(Index As Integer)
 		Dim i As Integer
 
-		' An index at or past RowCount steps RowCount times from the first row. This leaves
-		' the cursor one past the last row, not on it.
+		' An index at or past RowCount steps RowCount - 1 times from the first row. This
+		' leaves the cursor on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

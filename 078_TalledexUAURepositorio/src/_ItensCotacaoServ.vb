@@ -1081,16 +1081,16 @@ End Property
 
 	''' <summary>
 	''' Positions the recordset by zero-based index and clamps out-of-range values instead of
-	''' failing. Index 0 or less lands on the first row. Index at or past RowCount moves past the
+	''' failing. Index 0 or less lands on the first row. Index at or past RowCount moves to the
 	''' last row. For example, with 3 rows, Item(2) rewinds and moves twice to reach the third row,
-	''' and Item(5) rewinds and moves three times. With no rows the first branch runs and the loop
-	''' makes no moves.
+	''' and Item(5) rewinds and moves twice. With no rows the first branch runs and the loop makes
+	''' no moves.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
 		If ( Index >= MyBase.RowCount ) Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -785,12 +785,12 @@ Public MustInherit Class _ItensCurvaABC
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or beyond RowCount steps RowCount times from the first row, which is one
-        ' step past the last row. With an empty set RowCount is 0, the loop does not run and only
+        ' An Index at or beyond RowCount steps RowCount - 1 times from the first row, which
+        ' reaches the last row. With an empty set RowCount is 0, the loop does not run and only
         ' Rewind happens.
         If Index >= RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

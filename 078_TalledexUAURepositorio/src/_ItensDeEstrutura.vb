@@ -841,11 +841,11 @@ Public MustInherit Class _ItensDeEstrutura
 	''' cursor on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As integer)
-		' An index at or past RowCount moves RowCount times. With 3 rows, Index 5 moves three
-		' times and leaves the cursor past the last row, at EOF.
+		' An index at or past RowCount moves RowCount - 1 times. With 3 rows, Index 5 moves
+		' twice and leaves the cursor on the last row.
 		if Index >= Me.RowCount then
 			MyBase.Rewind()
-			for int As Integer = 0 To Me.RowCount - 1
+			for int As Integer = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			next
 		elseif Index <= 0 then

@@ -479,15 +479,15 @@ Public MustInherit Class _ItensDevolucaoMaterial
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward one row
 	''' at a time. Example with five rows: Index 2 takes two steps and lands on the third row.
-	''' Index 0 or a negative value stays on the first row. Index 5 or more takes five steps,
-	''' one past the last row. Every call starts again from the first row, so the cost grows
-	''' with Index.
+	''' Index 0 or a negative value stays on the first row. Index 5 or more takes four steps,
+	''' to the last row. Every call starts again from the first row, so the cost grows with
+	''' Index.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	    Dim i as Integer
 	    If Index >= Me.RowCount then
 	        Me.Rewind()
-	        For i = 0 To Me.RowCount - 1 
+	        For i = 0 To Me.RowCount - 2 
 	            Me.MoveNext()
 	        Next i
 	    Else

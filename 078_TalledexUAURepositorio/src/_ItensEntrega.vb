@@ -1114,13 +1114,13 @@ Public MustInherit Class _ItensEntrega
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
-		' An index at or past RowCount moves RowCount times from the first row, which leaves
-		' the cursor past the last row rather than on it. With an empty set, an index of 0
-		' takes this branch and the loop runs zero times.
+		' An index at or past RowCount moves RowCount - 1 times from the first row, which
+		' leaves the cursor on the last row. With an empty set, an index of 0 takes this
+		' branch and the loop runs zero times.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 			Dim i As Integer
-			For i = 0 To (MyBase.RowCount - 1)
+			For i = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

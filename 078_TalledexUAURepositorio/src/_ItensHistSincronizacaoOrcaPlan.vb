@@ -2811,15 +2811,15 @@ Public MustInherit Class _ItensHistSincronizacaoOrcaPlan
 #Region "Indexador" 
 	''' <summary>
 	''' Positions the cursor by stepping forward from the first row, so the cost grows with Index.
-	''' An Index of 0 or less gives the first row. An Index of RowCount or more steps RowCount times
-	''' and leaves the cursor past the last row. For example, with 3 rows Item(1) rewinds and moves
-	''' once to the second row, and Item(5) moves three times to EOF.
+	''' An Index of 0 or less gives the first row. An Index of RowCount or more steps RowCount - 1
+	''' times and leaves the cursor on the last row. For example, with 3 rows Item(1) rewinds and
+	''' moves once to the second row, and Item(5) moves twice to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next 
 		ElseIf Index <= 0 Then

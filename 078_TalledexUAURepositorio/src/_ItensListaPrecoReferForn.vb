@@ -759,16 +759,16 @@ Public MustInherit Class _ItensListaPrecoReferForn
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
     ''' grows with Index. Zero or a negative Index lands on the first row. An Index at or beyond
-    ''' RowCount steps RowCount times, which leaves the cursor one step past the last row. Example
-    ''' with RowCount 5: Index 2 makes two MoveNext calls and lands on the third row; Index 9 makes
-    ''' five.
+    ''' RowCount steps RowCount - 1 times, which leaves the cursor on the last row. Example with
+    ''' RowCount 5: Index 2 makes two MoveNext calls and lands on the third row; Index 9 makes
+    ''' four.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Dim _index As Integer
             MyBase.Rewind()
-            For _index = 0 To Me.RowCount - 1
+            For _index = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -795,15 +795,15 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 	''' <summary>
 	''' Index counts from zero, starting at the row Rewind leaves current. Index 2 makes two
-	''' MoveNext calls and lands on the third row. An index at or above RowCount makes RowCount
-	''' moves; with RowCount 3, Index 5 makes 3 moves, past the last row. Zero or a negative index
-	''' stays where Rewind leaves the cursor.
+	''' MoveNext calls and lands on the third row. An index at or above RowCount makes
+	''' RowCount - 1 moves; with RowCount 3, Index 5 makes 2 moves, to the last row. Zero or a
+	''' negative index stays where Rewind leaves the cursor.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If (Index >= RowCount) Then
 			Rewind()
 
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next i
 

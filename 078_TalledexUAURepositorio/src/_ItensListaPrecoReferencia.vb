@@ -747,9 +747,9 @@ Public MustInherit Class _ItensListaPrecoReferencia
 	''' <summary>
 	''' Moves to a zero-based row by rewinding and stepping forward, so each call costs Index
 	''' moves. Out-of-range values are clamped. Index &lt;= 0 lands on the first row. Index
-	''' &gt;= RowCount steps RowCount times and ends past the last row. With RowCount 5, Item(3)
-	''' makes 3 moves and lands on the fourth row, while Item(9) makes 5 moves and ends past the
-	''' fifth.
+	''' &gt;= RowCount steps RowCount - 1 times and ends on the last row. With RowCount 5,
+	''' Item(3) makes 3 moves and lands on the fourth row, while Item(9) makes 4 moves and ends
+	''' on the fifth.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
@@ -758,7 +758,7 @@ Public MustInherit Class _ItensListaPrecoReferencia
 		' no moves.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -893,12 +893,12 @@ Public MustInherit Class _ItensManut
   ''' costs up to RowCount moves.
   ''' </summary>
   Public Overloads Sub Item(ByVal Index As Integer)
-    ' With Index at or past RowCount, the loop makes RowCount moves from the first row, which
-    ' leaves the cursor past the last row. For example, RowCount 3 and Index 5 give three MoveNext
-    ' calls, ending at EOF.
+    ' With Index at or past RowCount, the loop makes RowCount - 1 moves from the first row, which
+    ' leaves the cursor on the last row. For example, RowCount 3 and Index 5 give two MoveNext
+    ' calls, ending on the last row.
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For x As Integer = 0 To Me.RowCount - 1
+      For x As Integer = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
       Exit Sub

@@ -1327,17 +1327,17 @@ Public MustInherit Class _ItensMedicao
 	''' Moves the cursor to a zero-based row by rewinding and stepping forward, so each call costs
 	''' up to Index moves. With 5 rows, Item(3) rewinds and calls MoveNext three times, landing on
 	''' the fourth row. Item(0) or any negative index stays on the first row. Item(5) or higher
-	''' steps past the last row and leaves the view at EOF.
+	''' steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 
-		' An index at or beyond RowCount steps RowCount times from the first row, which ends past
-		' the last row rather than on it.
+		' An index at or beyond RowCount steps RowCount - 1 times from the first row, which ends
+		' on the last row.
 		if (Index >= Me.RowCount) Then
 
 			Me.Rewind()
 
-			For index2 as Integer = 0 To Me.RowCount - 1
+			For index2 as Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			next
 

@@ -512,14 +512,14 @@ Partial Public MustInherit Class _ItensNotaFiscal
 
     ''' <summary>
     ''' Moves the cursor by counting MoveNext calls from the first row, so the cost grows with
-    ''' Index. An Index at or past RowCount makes RowCount calls, one for every row. A zero or
-    ''' negative Index only rewinds. For example, with 10 rows and Index 3 this is a Rewind followed
-    ''' by three MoveNext calls.
+    ''' Index. An Index at or past RowCount makes RowCount - 1 calls, one for every row after the
+    ''' first. A zero or negative Index only rewinds. For example, with 10 rows and Index 3 this is
+    ''' a Rewind followed by three MoveNext calls.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

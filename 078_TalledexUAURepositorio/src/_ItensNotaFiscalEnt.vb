@@ -1312,15 +1312,15 @@ Public MustInherit Class _ItensNotaFiscalEnt
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and stepping forward, so each call
 	''' costs up to RowCount moves. With 5 rows: Index 2 lands on the third row, Index 5 or more
-	''' moves past the last row, and 0 or a negative Index lands on the first.
+	''' moves to the last row, and 0 or a negative Index lands on the first.
 	''' </summary>
 	Public Sub Item(ByVal Index As integer)
 	
-		' An out-of-range Index is not rejected; it leaves the cursor past the last row. On an
+		' An out-of-range Index is not rejected; it leaves the cursor on the last row. On an
 		' empty entity (RowCount 0) any Index of 0 or more ends here with zero moves.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For i as integer = 0 To MyBase.RowCount - 1
+			For i as integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext
 			Next
 		Else

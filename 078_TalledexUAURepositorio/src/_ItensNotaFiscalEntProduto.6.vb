@@ -142,12 +142,12 @@ End Sub
 ''' rows. There is no seek, so every branch rewinds and steps forward from the first row.
 ''' </summary>
 Public Sub Item( Index As Integer)
-' An Index at or beyond RowCount steps RowCount times, which leaves the cursor past
-' the last row rather than on it. With no rows, any Index of zero or more lands here
-' and no step is taken.
+' An Index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor
+' on the last row. With no rows, any Index of zero or more lands here and no step is
+' taken.
 If Index >= RowCount Then
 Rewind()
-For i As Integer = 0 To RowCount - 1
+For i As Integer = 0 To RowCount - 2
 	MoveNext()
 Next
 ElseIf Index <= 0 Then

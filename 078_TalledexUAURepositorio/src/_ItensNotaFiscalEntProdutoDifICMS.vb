@@ -381,13 +381,13 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoDifICMS
     Public Sub Item(Index As Integer)
 
         ' Every call rewinds and walks forward, so the cost grows with Index. With RowCount 5:
-        ' Item(2) makes two moves and lands on the third row; Item(9) makes five moves and
-        ' ends one step past the last row; Item(-1) stays on the first row.
+        ' Item(2) makes two moves and lands on the third row; Item(9) makes four moves and
+        ' ends on the last row; Item(-1) stays on the first row.
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
 
                 MyBase.MoveNext()
             Next

@@ -2375,13 +2375,13 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' Index is zero-based. An index at or past RowCount walks forward RowCount times from
-        ' the first row, which ends beyond the last row. For example, with RowCount = 5 and
-        ' Index = 7, the cursor moves 5 times.
+        ' Index is zero-based. An index at or past RowCount walks forward RowCount - 1 times
+        ' from the first row, which ends on the last row. For example, with RowCount = 5 and
+        ' Index = 7, the cursor moves 4 times.
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
-            For idx As Integer = 0 To MyBase.RowCount - 1
+            For idx As Integer = 0 To MyBase.RowCount - 2
 
                 MyBase.MoveNext()
 

@@ -688,15 +688,15 @@ Public MustInherit Class _ItensNotaFiscalEntServicoXML
 
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index 0 or
-    ''' below stays on the first row, and an Index at or past RowCount moves past the last row. With
-    ''' 3 rows, Item(2) makes 2 moves and lands on the third row, while Item(5) makes 3 moves and
-    ''' ends past the end.
+    ''' below stays on the first row, and an Index at or past RowCount moves to the last row. With 3
+    ''' rows, Item(2) makes 2 moves and lands on the third row, while Item(5) makes 2 moves and ends
+    ''' on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -403,12 +403,12 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
     Public Sub Item(ByVal Index As Integer)
 
         ' An index at or past RowCount is not an error. The cursor rewinds and steps once per
-        ' row, so it ends beyond the last row instead of on it. For example, with 5 rows and
-        ' Index 9 it makes 5 MoveNext calls.
+        ' row after the first, so it ends on the last row. For example, with 5 rows and Index
+        ' 9 it makes 4 MoveNext calls.
         If Index >= Me.RowCount Then
             Dim i As Integer
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -634,14 +634,14 @@ Public MustInherit Class _ItensOrdemCompra
 	
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. An Index
-	''' at or past RowCount steps over every row and ends at EOF. Zero or a negative Index leaves
-	''' the cursor on the first row. With RowCount 3: Index 2 makes two MoveNext calls and lands on
-	''' the third row, while Index 5 makes three calls and ends at EOF.
+	''' at or past RowCount steps over every row and ends on the last row. Zero or a negative Index
+	''' leaves the cursor on the first row. With RowCount 3: Index 2 makes two MoveNext calls and
+	''' lands on the third row, while Index 5 makes two calls and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For itera as Integer = 0 to Me.RowCount - 1
+			For itera as Integer = 0 to Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

@@ -530,12 +530,12 @@ Public MustInherit Class _ItensOrdemCompraHist
 	'''	Traz o recordset para o registro [Index]
 	'''</summary>
 	public Overloads Sub Item(Index As Int32) 
-		' An Index at or past RowCount moves RowCount times after Rewind, which leaves the
-		' cursor past the last row. For example, with 3 rows and Index 5 there are three
-		' MoveNext calls, so the cursor sits after row 2 and not on it.
+		' An Index at or past RowCount moves RowCount - 1 times after Rewind, which leaves
+		' the cursor on the last row. For example, with 3 rows and Index 5 there are two
+		' MoveNext calls, so the cursor sits on row 2.
 		If Index >= RowCount Then	
 			Rewind()
-			Dim n As Int32 = RowCount -1
+			Dim n As Int32 = RowCount -2
 			Dim i As Int32
 			For i = 0 To n
 			   MoveNext()

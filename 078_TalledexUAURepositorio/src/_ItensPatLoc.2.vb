@@ -516,14 +516,14 @@ Partial Public MustInherit Class _ItensPatLoc
     ''' <summary>
     ''' Positions the cursor by stepping forward from the first row, so the cost grows with
     ''' Index. An Index of zero or below goes to the first row. An Index at or past RowCount is
-    ''' not rejected; the cursor is advanced once per row instead.
+    ''' not rejected; the cursor is advanced once per row after the first instead.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' With RowCount = 5, this calls MoveNext five times from the first row, one step
-            ' further than the largest valid Index of 4.
-            For i As Integer = 0 To CInt(Me.RowCount - 1)
+            ' With RowCount = 5, this calls MoveNext four times from the first row, as far
+            ' as the largest valid Index of 4.
+            For i As Integer = 0 To CInt(Me.RowCount - 2)
                 Me.MoveNext()
             Next
         Else

@@ -957,16 +957,16 @@ Public MustInherit Class _ItensPreAcompEntrega
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index.
-    ''' Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps RowCount times, past
+    ''' Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps RowCount - 1 times, to
     ''' the last row. With RowCount 5, Index 2 rewinds and moves twice to the third row. Index 7
-    ''' moves five times. With no rows, any Index only rewinds.
+    ''' moves four times. With no rows, any Index only rewinds.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
         If Index >= [RowCount] Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.[RowCount] - 1
+            For i As Integer = 0 To Me.[RowCount] - 2
                 Me.MoveNext()
             Next
 

@@ -505,14 +505,14 @@ MustInherit Public Class _ItensProcEstorno
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward. Index 3 makes three MoveNext calls
     ''' and lands on the fourth row. An index of 0 or less stays on the first row. An index at or
-    ''' beyond RowCount makes RowCount moves from the first row, which goes past the last row. The
-    ''' cost grows with the index on every call.
+    ''' beyond RowCount makes RowCount - 1 moves from the first row, which goes to the last row.
+    ''' The cost grows with the index on every call.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -426,11 +426,11 @@ Public MustInherit Class _ItensProcIntegracao
     Public Sub Item(ByVal Index As Integer)
         Dim count As Int32
 
-        ' If Index is past the last row, the loop steps RowCount times from the first row.
-        ' That leaves the cursor beyond the last row instead of raising.
+        ' If Index is past the last row, the loop steps RowCount - 1 times from the first
+        ' row. That leaves the cursor on the last row instead of raising.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For count = 0 To MyBase.RowCount - 1
+            For count = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

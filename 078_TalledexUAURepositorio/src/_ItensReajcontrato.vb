@@ -770,12 +770,12 @@ Public MustInherit Class _ItensReajcontrato
 
 	Public Sub Item ( ByVal Index As Integer)
 		Dim i As Int32
-		' An index at or past RowCount moves past the last row, to EOF. Zero or negative goes to
-		' the first row. Otherwise the cursor moves from the first row, e.g. Index 3 gives Rewind
-		' and then three MoveNext calls, landing on the fourth row.
+		' An index at or past RowCount moves to the last row. Zero or negative goes to the first
+		' row. Otherwise the cursor moves from the first row, e.g. Index 3 gives Rewind and then
+		' three MoveNext calls, landing on the fourth row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind
-			For i = 0 To MyBase.RowCount -1
+			For i = 0 To MyBase.RowCount -2
 				MyBase.MoveNext
 			Next i
 		Else

@@ -766,14 +766,14 @@ Public MustInherit Class _ItensReajcontratoHist
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. For example, Index 3
     ''' with 10 rows makes 3 MoveNext calls and lands on the fourth row. Index 0 or any negative
-    ''' value lands on the first row. Index 10 or more with 10 rows makes 10 moves and leaves the
-    ''' cursor past the last row.
+    ''' value lands on the first row. Index 10 or more with 10 rows makes 9 moves and leaves the
+    ''' cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

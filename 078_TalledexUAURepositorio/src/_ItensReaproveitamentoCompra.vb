@@ -1406,13 +1406,13 @@ Public MustInherit Class _ItensReaproveitamentoCompra
 		''' </summary>
 		''' <param name="Index">índice para o qual se deseja navegar</param>
 		Public Sub Item ( ByVal Index As Integer )
-			' An index at or past RowCount walks every row from the start and leaves the cursor
-			' past the last row. For example, with RowCount 3 and Index 5 there are three MoveNext
-			' calls, so there is no current row afterwards.
+			' An index at or past RowCount walks every row from the start and leaves the cursor on
+			' the last row. For example, with RowCount 3 and Index 5 there are two MoveNext calls,
+			' so the last row is current afterwards.
 			If (Index >= RowCount) Then
 				Rewind
 				Dim i As Integer
-				For i = 0 To RowCount - 1
+				For i = 0 To RowCount - 2
 					MoveNext()
 				Next i
 

@@ -418,11 +418,11 @@ Public MustInherit Class _ItensReaproveitamentoOC
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or beyond RowCount steps past the last row. The recordset is then at EOF,
-		' not on the last row.
+		' An index at or beyond RowCount steps to the last row. The recordset is then on the
+		' last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

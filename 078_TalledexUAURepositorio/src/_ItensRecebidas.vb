@@ -1731,13 +1731,13 @@ Public MustInherit Class _ItensRecebidas
 	Public Sub Item(Index As Integer)
 		Dim i As Integer
 
-		' Any Index of RowCount or more ends with Rewind plus RowCount moves, which takes the
-		' cursor past the last row. For example, RowCount 3 and Index 7 give three moves from
+		' Any Index of RowCount or more ends with Rewind plus RowCount - 1 moves, which takes
+		' the cursor to the last row. For example, RowCount 3 and Index 7 give two moves from
 		' the first row. With RowCount 0, every Index of 0 or more lands here and the loop
 		' does not run.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

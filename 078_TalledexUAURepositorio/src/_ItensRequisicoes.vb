@@ -2159,15 +2159,15 @@ Public MustInherit Class _ItensRequisicoes
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
     ''' cost grows with Index. An Index of 0 or less stays on the first row. An Index at or
-    ''' above RowCount steps RowCount times from the start, which leaves the cursor past the
+    ''' above RowCount steps RowCount - 1 times from the start, which leaves the cursor on the
     ''' last row. For example, with RowCount 3, Index 2 makes two MoveNext calls and lands on
-    ''' the third row, while Index 5 makes three and ends past the last row.
+    ''' the third row, while Index 5 makes two and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To (Me.RowCount - 1)
+            For i As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
             Exit Sub

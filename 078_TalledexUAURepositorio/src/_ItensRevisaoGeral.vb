@@ -1375,8 +1375,8 @@ Public MustInherit Class _ItensRevisaoGeral
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' Any index at or past RowCount leaves the cursor past the last row instead of
-        ' raising. Example: with 3 rows, Item(7) rewinds and moves 3 times, ending at EOF.
+        ' Any index at or past RowCount leaves the cursor on the last row instead of raising.
+        ' Example: with 3 rows, Item(7) rewinds and moves 2 times, ending on the last row.
         ' This test comes before the Index <= 0 test, so on an empty set Item(0) takes this
         ' branch too. The loop then runs zero times and the cursor stays where Rewind left it.
         If Index >= Me.RowCount Then
@@ -1384,7 +1384,7 @@ Public MustInherit Class _ItensRevisaoGeral
             ' Move to end.
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

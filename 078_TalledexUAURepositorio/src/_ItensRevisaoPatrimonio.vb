@@ -462,7 +462,7 @@ Public MustInherit Class _ItensRevisaoPatrimonio
         '--Desenvolvolvido FORA DO PADRÃO
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For x As Integer = 0 To MyBase.RowCount - 1
+            For x As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -1395,17 +1395,17 @@ Public MustInherit Class _ItensRevisaoProgramada
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
-    ''' grows with Index. An Index at or past RowCount steps RowCount times from the first row,
-    ''' which leaves the cursor past the last row. An Index of zero or less stays on the first row.
+    ''' grows with Index. An Index at or past RowCount steps RowCount - 1 times from the first row,
+    ''' which leaves the cursor on the last row. An Index of zero or less stays on the first row.
     ''' With 5 rows, Item(2) makes two MoveNext calls and lands on the third row, and Item(9) makes
-    ''' five.
+    ''' four.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' This test runs before the one for zero. On an empty set (RowCount 0), any Index of zero
         ' or more takes this branch, and the loop below runs no times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -2366,13 +2366,13 @@ Public MustInherit Class _ItensSimulados
     ''' grows with Index.
     ''' </summary>
     Public Sub Item(Index As Integer)
-        ' An Index at or beyond RowCount makes RowCount moves. With 10 rows and Index 10 or more,
-        ' that is 10 moves, which leaves the cursor past the last row.
+        ' An Index at or beyond RowCount makes RowCount - 1 moves. With 10 rows and Index 10 or
+        ' more, that is 9 moves, which leaves the cursor on the last row.
         If Index >= Me.RowCount Then
             Dim i As Integer
 
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

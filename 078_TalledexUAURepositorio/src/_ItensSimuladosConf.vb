@@ -1735,11 +1735,11 @@ Public MustInherit Class _ItensSimuladosConf
 	''' row. Index &lt;= 0 lands on the first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
-		' An Index at or past RowCount steps RowCount times, which leaves the cursor past the last
-		' row rather than on it.
+		' An Index at or past RowCount steps RowCount - 1 times, which leaves the cursor on the
+		' last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To ((Me.RowCount - 1))
+			For i As Integer = 0 To ((Me.RowCount - 2))
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1295,7 +1295,7 @@ Public MustInherit Class _ItensSimuladosConfServ
 		If Index >= RowCount Then
 		    MyBase.Rewind()
 
-		    For contIndice = 0 To RowCount - 1
+		    For contIndice = 0 To RowCount - 2
 		        MyBase.MoveNext()
 		    Next
 		Else    

@@ -1232,8 +1232,8 @@ Public MustInherit Class _ItensSimuladosServ
             Me.Rewind()
 
             'Avança o cursor até o último registro
-            For i = 0 To RowCount - 1
-                ' This loop makes RowCount moves starting from the first row.
+            For i = 0 To RowCount - 2
+                ' This loop makes RowCount - 1 moves starting from the first row.
                 Me.MoveNext()
             Next
 

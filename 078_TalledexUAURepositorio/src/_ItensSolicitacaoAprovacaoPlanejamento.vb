@@ -2272,16 +2272,16 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 	#Region "Criteria"
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. Index 0 or less goes to the first row.
-	''' Index RowCount or more calls MoveNext RowCount times from the first row. For example,
-	''' with 3 rows, Index 2 gives two MoveNext calls and lands on the third row, while Index 5
-	''' gives three.
+	''' Index RowCount or more calls MoveNext RowCount - 1 times from the first row. For
+	''' example, with 3 rows, Index 2 gives two MoveNext calls and lands on the third row,
+	''' while Index 5 gives two.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 		' Checked before the lower bound, so with an empty recordset any Index, even a
 		' negative one, takes this branch and loops zero times.
 		if Index >= Me.RowCount then
 			Me.Rewind()
-			For I as Integer = 0 To Me.RowCount -1
+			For I as Integer = 0 To Me.RowCount -2
 				Me.MoveNext()
 			Next
 		Elseif Index <= 0 then

@@ -785,13 +785,13 @@ Public MustInherit Class _ItensVenda
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. Index
 	''' 0 or a negative index leaves the cursor on the first row. Index &gt;= RowCount steps
-	''' RowCount times and ends past the last row. For example, with RowCount 3, Index 2 rewinds and
-	''' moves twice to the third row, while Index 7 moves three times to past the end.
+	''' RowCount - 1 times and ends on the last row. For example, with RowCount 3, Index 2 rewinds
+	''' and moves twice to the third row, while Index 7 moves twice, also to the third row.
 	''' </summary>
 	Public Sub Item( ByVal Index As Integer) 
 		If Index >= Me.RowCount Then
 			Me.Rewind() 		
-			For tempIndex As Integer = 0 To Me.RowCount - 1
+			For tempIndex As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else If Index > 0 Then

@@ -576,14 +576,14 @@ Public MustInherit Class _Itens_Proc
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each call
 	''' costs Index moves from the first row. Index 2 rewinds and calls MoveNext twice, landing on
 	''' the third row. An Index of zero or less lands on the first row. An Index at or beyond
-	''' RowCount steps past the last row.
+	''' RowCount steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 
 				Me.MoveNext()
 

@@ -2472,15 +2472,15 @@ Public MustInherit Class _JornadaTrabalho
 	
 	''' <summary>
 	''' Moves to the zero-based row Index by rewinding and then stepping forward, so the cost grows
-	''' with Index. An Index at or beyond RowCount ends past the last row (EOF), and zero or a
-	''' negative Index lands on the first row. For example, with RowCount 5, Index 2 makes two
-	''' MoveNext calls and stops on the third row, while Index 9 makes five calls and ends at EOF.
+	''' with Index. An Index at or beyond RowCount ends on the last row, and zero or a negative
+	''' Index lands on the first row. For example, with RowCount 5, Index 2 makes two MoveNext
+	''' calls and stops on the third row, while Index 9 makes four calls and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind
-			For i = 0 To (Me.RowCount-1)
+			For i = 0 To (Me.RowCount-2)
 				Me.MoveNext
 			Next 
 		Else

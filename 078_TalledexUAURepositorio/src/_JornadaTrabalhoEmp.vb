@@ -958,12 +958,12 @@ End Property
 
 		Dim i As Integer
 		
-		' An index at or past RowCount rewinds and then calls MoveNext RowCount times. This
-		' leaves the cursor after the last row, not on it.
+		' An index at or past RowCount rewinds and then calls MoveNext RowCount - 1 times.
+		' This leaves the cursor on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 	    
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next			
 			Return

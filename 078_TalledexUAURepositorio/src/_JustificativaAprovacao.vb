@@ -894,8 +894,8 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index, always starting from the first row. Index
-    ''' 0 or less stays on the first row. Index equal to or above RowCount steps past the last
-    ''' row: with 3 rows and Index 5, it makes 3 moves and ends after the end.
+    ''' 0 or less stays on the first row. Index equal to or above RowCount steps to the last
+    ''' row: with 3 rows and Index 5, it makes 2 moves and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -905,7 +905,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

@@ -1123,17 +1123,16 @@ Public MustInherit Class _JustificativaItensCot
     ''' Positions the cursor by walking from the first row, because the cursor only exposes
     ''' Rewind and MoveNext here. The cost grows with Index. Example with RowCount = 3: Index 2
     ''' makes two MoveNext calls and lands on the third row. Index 0 or any negative value lands
-    ''' on the first row. Index 3 or more makes three MoveNext calls and leaves the cursor past
-    ''' the last row.
+    ''' on the first row. Index 3 or more makes two MoveNext calls and leaves the cursor on the
+    ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An out-of-range index does not raise an error. It moves past the last row, so
-        ' callers must check EOF before reading columns.
+        ' An out-of-range index does not raise an error. It moves to the last row.
         If Index >= RowCount Then
             MyBase.Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

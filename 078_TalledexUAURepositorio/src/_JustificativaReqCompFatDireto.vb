@@ -678,8 +678,8 @@ Public ReadOnly Property Where As WhereClause
 
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index
-    ''' 0 or negative lands on the first row. An Index at or above RowCount steps RowCount times
-    ''' and leaves the cursor past the last row. Example: RowCount 3 and Index 5 give three
+    ''' 0 or negative lands on the first row. An Index at or above RowCount steps RowCount - 1
+    ''' times and leaves the cursor on the last row. Example: RowCount 3 and Index 5 give two
     ''' MoveNext calls. Index 2 gives two and lands on the third row.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
@@ -687,7 +687,7 @@ Public ReadOnly Property Where As WhereClause
     Dim i As Integer
         If Index >= RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

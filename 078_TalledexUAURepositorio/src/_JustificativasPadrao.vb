@@ -629,14 +629,13 @@ Public MustInherit Class _JustificativasPadrao
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index
     ''' 0 or below stays on the first row. Index 2 makes two MoveNext calls and lands on the
-    ''' third row. Index at or above RowCount moves past the last row and leaves the view at
-    ''' EOF.
+    ''' third row. Index at or above RowCount moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

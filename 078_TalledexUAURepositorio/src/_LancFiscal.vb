@@ -3135,13 +3135,13 @@ Public MustInherit Class _LancFiscal
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' Moves the cursor by stepping forward from the first row, so the cost grows with
-        ' Index. An Index at or past RowCount steps RowCount times and leaves the cursor one
-        ' step beyond the last row. Example: with 5 rows, Index 2 rewinds and moves twice,
-        ' landing on the third row; Index 7 moves five times.
+        ' Index. An Index at or past RowCount steps RowCount - 1 times and leaves the cursor
+        ' on the last row. Example: with 5 rows, Index 2 rewinds and moves twice, landing on
+        ' the third row; Index 7 moves four times.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim x As Integer
-            For x = 0 To Me.RowCount - 1
+            For x = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

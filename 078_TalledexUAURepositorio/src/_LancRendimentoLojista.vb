@@ -1409,12 +1409,12 @@ Public class ColumnNames
 
         Dim jdx As Int32
 
-        ' An index at or past RowCount steps RowCount times from the start, which leaves the
-        ' cursor past the last row rather than on it. With RowCount = 3 and Index = 5, there are
-        ' three MoveNext calls, not five.
+        ' An index at or past RowCount steps RowCount - 1 times from the start, which leaves the
+        ' cursor on the last row. With RowCount = 3 and Index = 5, there are two MoveNext calls,
+        ' not five.
         IF(Index >= Me.RowCount) Then
             Me.Rewind()
-            For jdx = 0 To Me.RowCount - 1
+            For jdx = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next            
           Exit Sub

@@ -1049,11 +1049,11 @@ Public MustInherit Class _LancSocietario
     ''' Method 
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
-        ' An Index at or past RowCount rewinds and then steps RowCount times. For example,
-        ' RowCount 4 and Index 9 give four MoveNext calls from the start.
+        ' An Index at or past RowCount rewinds and then steps RowCount - 1 times. For
+        ' example, RowCount 4 and Index 9 give three MoveNext calls from the start.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Int32 = 0 To Me.RowCount - 1
+            For i As Int32 = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -954,9 +954,9 @@ Public MustInherit Class _LayoutPersonalizacao
     ''' <summary>
     ''' Item moves the cursor by rewinding and then stepping forward, so the cost grows with
     ''' Index. Index 2 means a rewind and two MoveNext calls, which lands on the third row. An
-    ''' Index of RowCount or more steps past the last row. For example, with RowCount 5 and
-    ''' Index 7 it makes five MoveNext calls. A zero or negative Index leaves the cursor on the
-    ''' first row.
+    ''' Index of RowCount or more steps to the last row. For example, with RowCount 5 and Index
+    ''' 7 it makes four MoveNext calls. A zero or negative Index leaves the cursor on the first
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -964,7 +964,7 @@ Public MustInherit Class _LayoutPersonalizacao
         ' takes this branch, even for Index 0.
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For iCont As Integer = 0 To Me.RowCount - 1
+            For iCont As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -770,11 +770,11 @@ Public MustInherit Class _LayoutTelaDesktop
 	''' </summary>
 	Public Sub Item( ByVal Index As Integer)
 
-	   ' An Index at or past RowCount moves RowCount times from the start, which gives the
-	   ' same position as Index = RowCount.
+	   ' An Index at or past RowCount moves RowCount - 1 times from the start, which gives
+	   ' the same position as Index = RowCount.
 	   If Index >= Me.RowCount Then
 			Me.Rewind()
-			For cnt As Integer = 0 To Me.RowCount - 1 Step +1
+			For cnt As Integer = 0 To Me.RowCount - 2 Step +1
 				Me.MoveNext()
 			Next
 

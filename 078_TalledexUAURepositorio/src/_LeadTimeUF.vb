@@ -1337,14 +1337,14 @@ Public MustInherit Class _LeadTimeUF
 	''' <summary>
 	''' This positions the cursor by rewinding and stepping forward, so the cost grows with Index.
 	''' For example, Index 3 gives Rewind plus three MoveNext calls, ending on the fourth row. Zero
-	''' or a negative value stays on the first row. An Index of RowCount or more makes RowCount
+	''' or a negative value stays on the first row. An Index of RowCount or more makes RowCount - 1
 	''' steps.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf (Index <= 0) Then

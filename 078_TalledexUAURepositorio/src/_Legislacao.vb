@@ -468,11 +468,11 @@ Public MustInherit Class _Legislacao
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or beyond RowCount steps RowCount times from the first row, which leaves the
-        ' cursor past the last row. For example, with 5 rows it moves 5 times.
+        ' An Index at or beyond RowCount steps RowCount - 1 times from the first row, which leaves
+        ' the cursor on the last row. For example, with 5 rows it moves 4 times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

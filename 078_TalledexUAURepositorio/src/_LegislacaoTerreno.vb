@@ -428,12 +428,12 @@ Public MustInherit Class _LegislacaoTerreno
         Dim i As Integer
         Dim count As Integer
 
-        ' An index at or past the end moves RowCount times from the rewound position, leaving the
-        ' cursor one past the last row. For example, with RowCount 3 and Index 5, the loop runs 3
+        ' An index at or past the end moves RowCount - 1 times from the rewound position, leaving
+        ' the cursor on the last row. For example, with RowCount 3 and Index 5, the loop runs 2
         ' times.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            count = MyBase.RowCount - 1
+            count = MyBase.RowCount - 2
             For i = 0 To count Step 1
                 MyBase.MoveNext()
             Next

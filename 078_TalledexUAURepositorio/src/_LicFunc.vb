@@ -3738,11 +3738,11 @@ End Sub
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount steps RowCount times from the first row, which leaves the
-        ' cursor after the last row.
+        ' An index at or past RowCount steps RowCount - 1 times from the first row, which leaves
+        ' the cursor on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -372,19 +372,18 @@ Public MustInherit Class _LicFuncPerdaAqFerias
 
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index by stepping forward from the start. An
-	''' index at or beyond RowCount steps through all RowCount rows and ends past the last row. Zero
+	''' index at or beyond RowCount steps through all RowCount rows and ends on the last row. Zero
 	''' or a negative index stays on the first row. For example, Index 2 calls MoveNext twice and
 	''' lands on the third row.
 	''' </summary>
 	Public Sub Item(Index As Int32)
 
-		' The loop below runs MoveNext RowCount times, which is one step more than the last row
-		' needs.
+		' The loop below runs MoveNext RowCount - 1 times.
 		If index >= RowCount
 		
 			Rewind()
 
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 
 				MoveNext()
 

@@ -1250,13 +1250,13 @@ Public MustInherit Class _ListaPrecoReferForn
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index equal to or past RowCount steps over every row and leaves the cursor past
-        ' the last one. For example, with RowCount = 3, MoveNext runs three times.
+        ' An index equal to or past RowCount steps over every row and leaves the cursor on
+        ' the last row. For example, with RowCount = 3, MoveNext runs twice.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
             Dim i As Integer = 0
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
 
                 MyBase.MoveNext()
 

@@ -2527,13 +2527,13 @@ Public MustInherit Class _ListaPrecoReferencia
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
-        ' An index at or beyond RowCount does not stop on the last row.
+        ' An index at or beyond RowCount stops on the last row.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim intI As Int32
-            ' This makes RowCount MoveNext calls from the first row, which leaves the cursor
-            ' after the last row rather than on it.
-            For intI = 0 To Me.RowCount - 1
+            ' This makes RowCount - 1 MoveNext calls from the first row, which leaves the
+            ' cursor on the last row.
+            For intI = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next intI
             Exit Sub

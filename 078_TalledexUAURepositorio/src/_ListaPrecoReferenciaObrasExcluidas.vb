@@ -730,15 +730,15 @@ MustInherit Public Class _ListaPrecoReferenciaObrasExcluidas
     ''' <summary>
     ''' Positions the cursor by counting from the start: Rewind, then one MoveNext per step, so
     ''' Index 2 takes two steps. Index 0 or any negative value stays at the start. An Index of
-    ''' RowCount or more takes RowCount steps, one more than the last valid index. For example,
-    ''' with RowCount 3 it takes three steps, where Index 2 takes two.
+    ''' RowCount or more takes RowCount - 1 steps, the same as the last valid index. For
+    ''' example, with RowCount 3 it takes two steps, as Index 2 does.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Dim i As Integer
             MyBase.Rewind()
             i = 0
-            do While i <= Me.RowCount -1
+            do While i <= Me.RowCount -2
                 MyBase.MoveNext
                 i = i + 1
             Loop

@@ -1239,12 +1239,12 @@ Public MustInherit Class _LocalArmazenamento
 
         Dim i As Integer
 
-        ' An index at or past RowCount moves the cursor past the last row, because from the
-        ' first row RowCount MoveNext calls end at EOF. Zero and negative indexes land on the
-        ' first row. For example, Index 2 rewinds and then moves twice, to the third row.
+        ' An index at or past RowCount moves the cursor to the last row, because from the
+        ' first row RowCount - 1 MoveNext calls reach it. Zero and negative indexes land on
+        ' the first row. For example, Index 2 rewinds and then moves twice, to the third row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

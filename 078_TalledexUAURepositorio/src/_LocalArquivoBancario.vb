@@ -1070,9 +1070,9 @@ Public MustInherit Class _LocalArquivoBancario
 	''' <summary>
 	''' Positions the cursor by index from the first row, using Rewind and then Index calls to
 	''' MoveNext. For example, Index 3 lands on the fourth row after three moves. Index 0 or
-	''' below stays on the first row. Index equal to or above RowCount moves RowCount times,
-	''' going past the last row. Cost grows with Index because every call starts over from
-	''' Rewind.
+	''' below stays on the first row. Index equal to or above RowCount moves RowCount - 1
+	''' times, going to the last row. Cost grows with Index because every call starts over
+	''' from Rewind.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -1082,7 +1082,7 @@ Public MustInherit Class _LocalArquivoBancario
 
 			Dim i As Integer = 0
 
-			While (i <= Me.RowCount - 1)
+			While (i <= Me.RowCount - 2)
 				Me.MoveNext()
 				i = (i + 1)
 			End While

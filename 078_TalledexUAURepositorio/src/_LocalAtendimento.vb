@@ -396,12 +396,11 @@ Public MustInherit Class _LocalAtendimento
 
     Public Sub Item(ByVal Index As Integer)
         Dim CountIndex As Integer
-        ' Any Index at or beyond RowCount rewinds and moves RowCount times, which ends one
-        ' step past the last row. For example, with 3 rows, Index 7 gives three MoveNext
-        ' calls.
+        ' Any Index at or beyond RowCount rewinds and moves RowCount - 1 times, which ends
+        ' on the last row. For example, with 3 rows, Index 7 gives two MoveNext calls.
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For CountIndex = 0 To (Me.RowCount - 1)
+            For CountIndex = 0 To (Me.RowCount - 2)
                 MyBase.MoveNext()
             Next
         Else

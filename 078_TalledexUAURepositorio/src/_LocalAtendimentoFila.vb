@@ -821,14 +821,14 @@ Public MustInherit Class _LocalAtendimentoFila
   ''' <summary>
   ''' Moves the cursor to a zero-based row by rewinding and stepping forward. Index 3 gives four
   ''' rows visited and the cursor on the fourth row. Index 0 or below stays on the first row. An
-  ''' Index of RowCount or more takes as many steps as there are rows.
+  ''' Index of RowCount or more takes one step fewer than there are rows.
   ''' </summary>
   Sub Item(ByVal Index As Integer)
     Dim i As Integer
 
     If Index >= RowCount Then
       Rewind()
-      For i = 0 To RowCount - 1
+      For i = 0 To RowCount - 2
         MoveNext()
       Next
     ElseIf Index <= 0 Then

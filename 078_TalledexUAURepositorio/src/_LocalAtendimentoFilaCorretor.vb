@@ -496,14 +496,14 @@ Public MustInherit Class _LocalAtendimentoFilaCorretor
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and stepping forward. For example, Index 3
 	''' with 10 rows rewinds and calls MoveNext three times, landing on the fourth row. Index 0 or
-	''' below stays on the first row. Index equal to or above RowCount steps RowCount times, past
+	''' below stays on the first row. Index equal to or above RowCount steps RowCount - 1 times, to
 	''' the last row. Each call costs up to RowCount moves.
 	''' </summary>
 	Public Sub [Item](ByVal Index As Integer)
 		Dim i As Integer
 		If (Index >= Me.RowCount) Then
 			Me.Rewind
-			For i = 0 To Me.RowCount - 1 Step 1
+			For i = 0 To Me.RowCount - 2 Step 1
 				Me.MoveNext()
 			Next
 			Return

@@ -437,11 +437,11 @@ Public MustInherit Class _LocalInsEstoque
 		Public Sub Item(Index As Integer)
 
 			' Any Index at or past RowCount steps through all RowCount rows. This leaves the
-			' cursor past the last row instead of raising an error.
+			' cursor on the last row instead of raising an error.
 			If Index >= Me.RowCount Then
 				Me.Rewind()
 
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 

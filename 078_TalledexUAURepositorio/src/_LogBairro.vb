@@ -551,11 +551,11 @@ Inherits SqlClientEntity
     ''' example, Index 2 means Rewind and then two MoveNext calls, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or beyond RowCount takes RowCount steps from the first row and ends past the
-        ' last row. It does not clamp to the last row.
+        ' An index at or beyond RowCount takes RowCount - 1 steps from the first row and ends on
+        ' the last row. It clamps to the last row.
         If Index >= MyBase.RowCount() Then
             MyBase.Rewind()
-            For cont As Integer = 0 To MyBase.RowCount() - 1
+            For cont As Integer = 0 To MyBase.RowCount() - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

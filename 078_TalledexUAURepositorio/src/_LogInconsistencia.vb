@@ -835,11 +835,11 @@ Public MustInherit Class _LogInconsistencia
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' Any index at or past RowCount steps through every row and leaves the cursor at EOF.
-        ' With RowCount 3 and Index 5, MoveNext runs 3 times.
+        ' Any index at or past RowCount steps through every row and leaves the cursor on the
+        ' last row. With RowCount 3 and Index 5, MoveNext runs 2 times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

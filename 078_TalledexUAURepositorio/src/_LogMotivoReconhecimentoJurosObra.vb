@@ -637,13 +637,13 @@ Public MustInherit Class _LogMotivoReconhecimentoJurosObra
     ''' <summary>
     ''' Moves the current row to a zero-based position by rewinding and stepping forward. With
     ''' Index 3 there are three MoveNext calls, so the fourth row becomes current. An Index of
-    ''' RowCount or more steps past the last row and ends at EOF. Zero or a negative value
-    ''' leaves the first row current.
+    ''' RowCount or more steps to the last row. Zero or a negative value leaves the first row
+    ''' current.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1065,13 +1065,13 @@ Public MustInherit Class _LogPermissao
         Dim row As Integer
         Dim lastRowIndex As Integer
 
-        ' Any index at or beyond the row count moves one step for each loaded row after rewinding,
-        ' which leaves the cursor past the last row.
+        ' Any index at or beyond the row count moves one step for each loaded row after the first,
+        ' which leaves the cursor on the last row.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
 
-            lastRowIndex = Me.RowCount - 1
+            lastRowIndex = Me.RowCount - 2
 
             For row = 0 To lastRowIndex
                 Me.MoveNext()

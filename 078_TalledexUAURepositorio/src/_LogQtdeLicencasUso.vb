@@ -678,7 +678,7 @@ Public MustInherit Class _LogQtdeLicencasUso
     ''' <summary>
     ''' Positions the cursor at a zero-based row by rewinding and stepping forward, so cost
     ''' grows with Index. For example, Index 2 rewinds and then calls MoveNext twice, landing on
-    ''' the third row. Index at or beyond RowCount leaves the cursor past the last row; zero or
+    ''' the third row. Index at or beyond RowCount leaves the cursor on the last row; zero or
     ''' negative lands on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -688,7 +688,7 @@ Public MustInherit Class _LogQtdeLicencasUso
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
 
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -1682,15 +1682,15 @@ Public MustInherit Class _LogReconhecimentoControleFinanceiro
 
     ''' <summary>
     ''' Positions the cursor by calling MoveNext repeatedly after Rewind, so the cost grows with
-    ''' Index. An Index at or past RowCount makes RowCount moves, ending one step after the last
-    ''' row. An Index of 0 or less stays where Rewind puts it. For example, with 5 rows, Item(2)
-    ''' makes two moves to the third row, and Item(9) makes five moves.
+    ''' Index. An Index at or past RowCount makes RowCount - 1 moves, ending on the last row. An
+    ''' Index of 0 or less stays where Rewind puts it. For example, with 5 rows, Item(2) makes
+    ''' two moves to the third row, and Item(9) makes four moves.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -907,13 +907,13 @@ Public MustInherit Class _LogReconhecimentoJurosObra
 #Region "Except Methods"
 	''' <summary>
 	''' This positions the cursor by counting MoveNext calls from the first row. With three
-	''' rows: Index 2 lands on the third row, Index 3 or more ends at EOF, and 0 or any negative
-	''' value stays on the first row.
+	''' rows: Index 2 lands on the third row, Index 3 or more ends on the last row, and 0 or any
+	''' negative value stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 		If Index >= me.RowCount then
 			Me.Rewind
-			For i as Integer = 0 To me.RowCount - 1
+			For i as Integer = 0 To me.RowCount - 2
 				Me.MoveNext
 			Next
 		Else If Index <= 0 then

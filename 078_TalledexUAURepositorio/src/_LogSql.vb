@@ -428,15 +428,15 @@ Public MustInherit Class _LogSql
 
     ''' <summary>
     ''' Moves the cursor to row Index, counting from zero. Index &lt;= 0 goes to the first row.
-    ''' Index &gt;= RowCount makes RowCount moves from the first row, one step past the last
-    ''' row. Example: with 5 rows, Index 3 makes three MoveNext calls and lands on the fourth
-    ''' row, and Index 7 makes five calls.
+    ''' Index &gt;= RowCount makes RowCount - 1 moves from the first row, to the last row.
+    ''' Example: with 5 rows, Index 3 makes three MoveNext calls and lands on the fourth row,
+    ''' and Index 7 makes four calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -310,14 +310,14 @@ End Function
 
 ''' <summary>
 ''' Moves to row Index counted from zero. Index &lt;= 0 rewinds. Index &gt;= RowCount steps
-''' past the last row; for example, RowCount 3 with Index 5 gives three MoveNext calls.
+''' to the last row; for example, RowCount 3 with Index 5 gives two MoveNext calls.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
 	Dim i As Integer
 	If Index >= Me.RowCount Then
 		Me.Rewind()
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 	Else

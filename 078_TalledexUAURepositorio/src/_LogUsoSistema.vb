@@ -347,15 +347,15 @@ Public MustInherit Class _LogUsoSistema
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so each call costs one MoveNext per
     ''' row skipped. An Index of 0 or less lands on the first row. An Index of 2 rewinds and
-    ''' moves twice, landing on the third row. An Index at or past RowCount moves RowCount
-    ''' times, which steps past the last row.
+    ''' moves twice, landing on the third row. An Index at or past RowCount moves RowCount - 1
+    ''' times, which steps to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If (Index >= (MyBase.RowCount)) Then
 
             MyBase.Rewind()
-            For counter As Integer = 0 To (MyBase.RowCount - 1)
+            For counter As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
 

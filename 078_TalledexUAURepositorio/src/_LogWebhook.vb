@@ -571,14 +571,14 @@ Partial Public MustInherit Class _LogWebhook
 
 	''' <summary>
 	''' Moves the cursor to a zero-based row. Index &lt;= 0 gives the first row. Index &gt;=
-	''' RowCount advances RowCount times from the start. With RowCount = 5 and Index = 2, it rewinds
-	''' and then calls MoveNext twice.
+	''' RowCount advances RowCount - 1 times from the start. With RowCount = 5 and Index = 2, it
+	''' rewinds and then calls MoveNext twice.
 	''' </summary>
 	public sub Item(Index as integer )
 		Dim i as integer
 		if Index >= RowCount then
 			Rewind()
-			for i = 0 to RowCount -1
+			for i = 0 to RowCount -2
 				MoveNext()
 			Next
 			Exit sub

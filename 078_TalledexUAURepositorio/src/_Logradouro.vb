@@ -751,7 +751,7 @@ Public MustInherit Class _Logradouro
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 3 gives Rewind and then
 	''' three MoveNext calls, which lands on the fourth row. An index of zero or less lands on
-	''' the first row. An index of RowCount or more steps RowCount times, ending one past the
+	''' the first row. An index of RowCount or more steps RowCount - 1 times, ending on the
 	''' last row. The cost grows with the index, because every call starts again from the first
 	''' row.
 	''' </summary>
@@ -760,7 +760,7 @@ Public MustInherit Class _Logradouro
 			Me.Rewind()
 
 			Dim i As Integer
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

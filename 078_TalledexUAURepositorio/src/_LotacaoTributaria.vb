@@ -1368,7 +1368,7 @@ Public MustInherit Class _LotacaoTributaria
 	''' <summary>
 	''' Positions the cursor on zero-based row Index by rewinding and stepping forward. Index 3
 	''' rewinds and calls MoveNext three times (counter 2, loop 0 to 2), landing on the fourth row.
-	''' An Index at or past RowCount steps RowCount times, which leaves the cursor past the last
+	''' An Index at or past RowCount steps RowCount - 1 times, which leaves the cursor on the last
 	''' row. An Index of zero or below stays on the first row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
@@ -1376,7 +1376,7 @@ Public MustInherit Class _LotacaoTributaria
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind
 			Dim i As Integer
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext
 			Next
 		Elseif (Index <= 0) Then

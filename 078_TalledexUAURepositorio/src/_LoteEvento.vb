@@ -1301,12 +1301,11 @@ Public MustInherit Class _LoteEvento
     ''' below.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or beyond RowCount moves one step past the last row, so the cursor ends
-        ' at EOF instead of on a row. For example, with 5 rows and an index of 7, Rewind is
-        ' followed by 5 MoveNext calls.
+        ' An index at or beyond RowCount moves to the last row. For example, with 5 rows and
+        ' an index of 7, Rewind is followed by 4 MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For indice As Integer = 0 To Me.RowCount - 1
+            For indice As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

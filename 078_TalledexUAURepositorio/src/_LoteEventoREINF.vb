@@ -1796,10 +1796,10 @@ Public MustInherit Class _LoteEventoREINF
 
 		' Index is zero-based. Example with RowCount 3: Index 0 or a negative value gives the
 		' first row. Index 2 gives the third row after two MoveNext calls. Index 3 or more
-		' moves three times, past the last row.
+		' moves twice, to the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For x As Integer = 0 To Me.RowCount - 1
+			For x As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

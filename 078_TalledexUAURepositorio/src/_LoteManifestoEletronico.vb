@@ -628,13 +628,13 @@ Public MustInherit Class _LoteManifestoEletronico
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward Index times, so the cost grows with
     ''' Index. With 5 rows, Index 2 stops on the third row. Index 0 or below stays on the first row.
-    ''' Index 5 or more steps RowCount times, which moves past the last row.
+    ''' Index 5 or more steps RowCount - 1 times, which moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

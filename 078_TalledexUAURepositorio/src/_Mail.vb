@@ -1435,8 +1435,8 @@ Public MustInherit Class _Mail
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
-    ''' at or past RowCount steps past the last row. An Index of 0 or less stays on the first
-    ''' row. Index 3 steps forward three times, to the fourth row.
+    ''' at or past RowCount steps to the last row. An Index of 0 or less stays on the first row.
+    ''' Index 3 steps forward three times, to the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
@@ -1445,9 +1445,9 @@ Public MustInherit Class _Mail
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            ' Stepping RowCount times from the first row leaves the cursor past the end. For
-            ' example, 5 rows give 5 moves.
-            count = Me.RowCount - 1
+            ' Stepping RowCount - 1 times from the first row leaves the cursor on the last
+            ' row. For example, 5 rows give 4 moves.
+            count = Me.RowCount - 2
 
             For i = 0 To count
                 Me.MoveNext()

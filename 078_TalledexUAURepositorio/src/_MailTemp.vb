@@ -539,12 +539,12 @@ Public MustInherit Class _MailTemp
     ''' Positions the cursor by walking forward from the first row, so the cost grows with
     ''' Index. For example, Index 2 means two MoveNext calls and lands on the third row. A
     ''' negative or zero Index lands on the first row. An Index at or past RowCount makes
-    ''' RowCount moves, which leaves the cursor past the last row.
+    ''' RowCount - 1 moves, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -265,10 +265,10 @@ Partial Public MustInherit Class _ManifestoEletronico
 	''' moves. Item(3) rewinds and moves three times, landing on the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or beyond RowCount makes RowCount moves from the first row.
+		' An index at or beyond RowCount makes RowCount - 1 moves from the first row.
 		If Index >= RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -383,10 +383,10 @@ Public MustInherit Class _ManifestoEletronicoCIOT
 				Next
 			End If
 		Else
-			' If Index is RowCount or more, the cursor moves RowCount times, which is one step
-			' past the last row. With no rows loaded, it only rewinds.
+			' If Index is RowCount or more, the cursor moves RowCount - 1 times, which reaches
+			' the last row. With no rows loaded, it only rewinds.
 			Me.Rewind()
-			For x As Integer = 0 To Me.RowCount - 1
+			For x As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		End If

@@ -356,15 +356,15 @@ Public MustInherit Class _ManifestoEletronicoCarregamento
 	
 	''' <summary>
 	''' Positions the cursor by counting moves from the first row. Index 2 rewinds, then moves twice
-	''' and lands on the third row. Any Index of RowCount or more runs past the last row, to EOF.
+	''' and lands on the third row. Any Index of RowCount or more runs to the last row.
 	''' Zero or negative stays on the first row. The cost grows with Index.
 	''' </summary>
 	Public Sub Item(Index As Integer)
         If (Index >= Me.RowCount) 
             Me.Rewind()
             Dim ctr As Integer
-            ' RowCount moves from the first row end after the last row, not on it.
-            For ctr = 0 To Me.RowCount - 1
+            ' RowCount - 1 moves from the first row end on the last row.
+            For ctr = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next 
             Return

@@ -644,13 +644,13 @@ Public MustInherit Class _ManifestoEletronicoContratante
 	'************************* Objeto DynamicQuery *********************
     Public Sub Item(ByVal Index As Integer)
 		
-		' An index at or past RowCount leaves the cursor after the last row. With RowCount 0, any
+		' An index at or past RowCount leaves the cursor on the last row. With RowCount 0, any
 		' index of 0 or more lands here, and the loop runs zero times.
 		If Index >= Me.RowCount    
 
 			Me.Rewind()    
 
-			For i As Integer  = 0 To Me.RowCount - 1    
+			For i As Integer  = 0 To Me.RowCount - 2    
 
 				Me.MoveNext()    
 

@@ -944,7 +944,7 @@ Public MustInherit Class _ManifestoEletronicoDocVinculados
 
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -647,7 +647,7 @@ Public MustInherit Class _ManifestoEletronicoDocVinculadosEnt
        ''' <summary>
        ''' Positions the cursor on row Index (zero-based) by rewinding and stepping forward, so the
        ''' cost grows with Index. Index 0 or below lands on the first row. Index &gt;= RowCount
-       ''' steps RowCount times, past the last row. Example: Item(2) rewinds and calls MoveNext
+       ''' steps RowCount - 1 times, to the last row. Example: Item(2) rewinds and calls MoveNext
        ''' twice, landing on the third row.
        ''' </summary>
        Public Sub Item(ByVal Index As Integer)
@@ -656,7 +656,7 @@ Public MustInherit Class _ManifestoEletronicoDocVinculadosEnt
 
                Me.Rewind()
 
-               For i As Integer = 0 To RowCount - 1
+               For i As Integer = 0 To RowCount - 2
                    Me.MoveNext()
                Next
 

@@ -294,14 +294,14 @@ Public MustInherit Class _ManifestoEletronicoMunicipDescarregamento
     ''' <summary>
     ''' Places the cursor by stepping from the first row. Index &lt;= 0 lands on the first row. With
     ''' 5 rows, Index 3 takes three MoveNext calls and lands on the fourth row, and Index 5 or 7
-    ''' takes five calls and ends past the last row. The first branch is tested first, so with no
-    ''' rows any Index rewinds and moves zero times.
+    ''' takes four calls and ends on the last row. The first branch is tested first, so with no rows
+    ''' any Index rewinds and moves zero times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

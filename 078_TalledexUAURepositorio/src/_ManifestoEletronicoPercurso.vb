@@ -678,11 +678,11 @@ Public MustInherit Class _ManifestoEletronicoPercurso
 
 	Public Sub Item(Index As Integer)
 
-		' Any index at or beyond RowCount moves RowCount times from the start, which leaves
-		' the cursor one step past the last row.
+		' Any index at or beyond RowCount moves RowCount - 1 times from the start, which
+		' leaves the cursor on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For index2 As Integer = 0 To Me.RowCount - 1
+			For index2 As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

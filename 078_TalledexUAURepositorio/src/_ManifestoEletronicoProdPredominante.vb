@@ -497,7 +497,7 @@ Public MustInherit Class _ManifestoEletronicoProdPredominante
 	''' <summary>
 	''' This moves the cursor to the zero-based row Index by rewinding and then stepping forward. An
 	''' Index of 0 or below stays where Rewind leaves it. An Index equal to or above RowCount steps
-	''' RowCount times instead. For example, with RowCount 5 and Index 7 that is five MoveNext
+	''' RowCount - 1 times instead. For example, with RowCount 5 and Index 7 that is four MoveNext
 	''' calls, and with Index 3 it is three.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
@@ -506,7 +506,7 @@ Public MustInherit Class _ManifestoEletronicoProdPredominante
 		If (Index >= Me.RowCount) Then
 	
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

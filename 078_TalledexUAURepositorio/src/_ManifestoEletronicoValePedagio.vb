@@ -474,14 +474,14 @@ Public MustInherit Class _ManifestoEletronicoValePedagio
     ''' <summary>
     ''' Moves to a zero-based row by rewinding and stepping forward. Index 0 or a negative index
     ''' stays on the first row. Index 2 steps twice, to the third row. An index equal to or above
-    ''' RowCount steps RowCount times, one step beyond the last row. Every call walks from the
-    ''' start, so the cost grows with Index.
+    ''' RowCount steps RowCount - 1 times, to the last row. Every call walks from the start, so
+    ''' the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= RowCount Then
             MyBase.Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

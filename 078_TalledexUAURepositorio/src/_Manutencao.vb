@@ -2256,9 +2256,9 @@ Partial Public MustInherit Class _Manutencao
         ' more lands here and the loop makes no moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' Steps RowCount times from the first row, which leaves the cursor past the last
-            ' row rather than on it. With 5 rows, Item(9) makes five moves.
-            For J = 0 To Me.RowCount - 1
+            ' Steps RowCount - 1 times from the first row, which leaves the cursor on the
+            ' last row. With 5 rows, Item(9) makes four moves.
+            For J = 0 To Me.RowCount - 2
                     Me.MoveNext()
             Next
         Else

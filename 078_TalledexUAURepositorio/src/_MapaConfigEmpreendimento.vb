@@ -1189,14 +1189,15 @@ End Sub
     ''' This positions the cursor by a zero-based index. It rewinds, then calls MoveNext, so
     ''' each call costs up to Index moves whatever the current position is. For example, Index 3
     ''' on a set of five rows gives three MoveNext calls after the rewind. An index at or above
-    ''' RowCount steps once per loaded row. Zero or a negative index only rewinds.
+    ''' RowCount steps once per loaded row after the first. Zero or a negative index only
+    ''' rewinds.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
-            For i As Integer = 0 To (MyBase.RowCount - 1)
+            For i As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
 

@@ -366,12 +366,12 @@ End Function
    ''' <summary>
    ''' Index is zero-based and clamped. Any value at or below 0 lands on the first row. Index 2
    ''' rewinds and then moves twice, landing on the third row. Any value at or beyond RowCount
-   ''' moves RowCount times from the start, which ends past the last row.
+   ''' moves RowCount - 1 times from the start, which ends on the last row.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer) 
        If Index >= MyBase.RowCount Then
            MyBase.Rewind()
-           For i As Integer = 0 To MyBase.RowCount - 1
+           For i As Integer = 0 To MyBase.RowCount - 2
                MyBase.MoveNext()
            Next i
        ElseIf Index <= 0 Then

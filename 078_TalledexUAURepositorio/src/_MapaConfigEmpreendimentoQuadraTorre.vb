@@ -1816,11 +1816,11 @@ Public MustInherit Class _MapaConfigEmpreendimentoQuadraTorre
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		' Example with RowCount 3. Item(1) rewinds and steps once, to the second row. Item(3)
-		' or higher steps three times, past the last row, and leaves the cursor at EOF.
+		' or higher steps twice, to the last row.
 		' Item(0) or a negative index stays on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -729,13 +729,13 @@ Public MustInherit Class _MapaDemonstrativoParte
     Public Sub Item(ByVal Index As Int32)
 
         ' Moves the cursor to the zero-based row Index by rewinding and stepping forward.
-        ' Index past the last row steps RowCount times and leaves the cursor after the last
-        ' row. Zero or a negative Index leaves it on the first row. Example: with 5 rows,
-        ' Item(2) makes two MoveNext calls and lands on the third row, while Item(7) makes
-        ' five.
+        ' Index past the last row steps RowCount - 1 times and leaves the cursor on the
+        ' last row. Zero or a negative Index leaves it on the first row. Example: with 5
+        ' rows, Item(2) makes two MoveNext calls and lands on the third row, while Item(7)
+        ' makes four.
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            For i As Int32 = 0 To MyBase.RowCount - 1
+            For i As Int32 = 0 To MyBase.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

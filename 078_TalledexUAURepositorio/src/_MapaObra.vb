@@ -341,7 +341,7 @@ Public MustInherit Class _MapaObra
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For example,
 	''' Index 2 gives two MoveNext calls and lands on the third row. Index 0 or below rewinds to the
-	''' first row. Index of RowCount or more steps past the last row.
+	''' first row. Index of RowCount or more steps to the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
@@ -349,7 +349,7 @@ Public MustInherit Class _MapaObra
 
 			Me.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -650,12 +650,12 @@ Public MustInherit Class _MapaOrcamento
 
     Public Sub Item(Index As Integer)
 
-        ' Any index at or past the end rewinds and then steps RowCount times. This leaves the
-        ' cursor after the last row instead of wrapping around or throwing.
+        ' Any index at or past the end rewinds and then steps RowCount - 1 times. This leaves
+        ' the cursor on the last row instead of wrapping around or throwing.
         If Index >= Me.RowCount Then
             Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
 
                 MoveNext()
             Next

@@ -364,12 +364,12 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
     ''' Move o cursor apenas para frente, ou seja, se o index passado for menor que o index corrente os dados serão lidos novamente do inicio
     ''' </remarks>
     Public Overloads Sub Item(ByVal Index As Integer)
-        ' An index at or past the end moves the cursor RowCount times from the start, which leaves
-        ' it after the last row. For example, with RowCount 5 and Index 9 it makes five moves.
+        ' An index at or past the end moves the cursor RowCount - 1 times from the start, which
+        ' leaves it on the last row. For example, with RowCount 5 and Index 9 it makes four moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -333,14 +333,14 @@ Partial Public MustInherit Class _MapaProjeto
     ''' </summary>
     ''' <param name="Index">Indice que deseja ir (0 = primeiro item)</param>
     Public Sub Item(ByVal Index As Int32)
-        ' Any index at or past the end rewinds and then steps once per row, which leaves the
-        ' position beyond the last row rather than on it. With RowCount = 0 the loop does not run,
-        ' so the call only rewinds.
+        ' Any index at or past the end rewinds and then steps once per row after the first, which
+        ' leaves the position on the last row. With RowCount = 0 the loop does not run, so the
+        ' call only rewinds.
         If (Index >= Me.RowCount) Then
             Dim i As Int32
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
             Return

@@ -949,13 +949,13 @@ Public MustInherit Class _MaquinetasCartao
     ''' <summary>
     ''' Index counts from zero, so Index 2 rewinds and moves forward twice to the third row.
     ''' Index 0 or a negative index stays on the first row. An Index of RowCount or more moves
-    ''' RowCount times. For example, with RowCount 3 and Index 5, three moves leave the cursor
-    ''' one step past the last row.
+    ''' RowCount - 1 times. For example, with RowCount 3 and Index 5, two moves leave the
+    ''' cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For [step] As Integer = 0 To Me.RowCount - 1
+            For [step] As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -693,15 +693,14 @@ Public MustInherit Class _MarcaInsumo
 
     ''' <summary>
     ''' Positions the cursor by walking from the first row. Index &lt;= 0 rewinds to the first row.
-    ''' Index &gt;= RowCount moves past the last row, leaving the view at EOF. Otherwise it moves
-    ''' Index steps. For example, Index 3 means rewind plus three MoveNext calls, which lands on the
-    ''' fourth row.
+    ''' Index &gt;= RowCount moves to the last row. Otherwise it moves Index steps. For example,
+    ''' Index 3 means rewind plus three MoveNext calls, which lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
         ElseIf Index <= 0 Then

@@ -254,13 +254,13 @@ Public MustInherit Class _MarcaModelo
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward. Index 2 gives two MoveNext calls and
 	''' lands on the third row. Zero or a negative index stays on the first row. An index of
-	''' RowCount or more steps RowCount times from the first row.
+	''' RowCount or more steps RowCount - 1 times from the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

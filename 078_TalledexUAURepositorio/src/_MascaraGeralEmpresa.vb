@@ -859,13 +859,13 @@ Public MustInherit Class _MascaraGeralEmpresa
 	''' <summary>
 	''' Positions the cursor by moving forward from the first row. With 5 rows, Index 2 rewinds
 	''' and moves twice, landing on the third row. Index 0 or below stays on the first row.
-	''' Index 5 or more moves five times, past the last row.
+	''' Index 5 or more moves four times, to the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		Dim i as Integer	
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1 
+			For i = 0 To MyBase.RowCount - 2 
 				MyBase.MoveNext()
 			Next
 		Else

@@ -1640,13 +1640,13 @@ Public MustInherit Class _MascaraPlcEmp
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For
 	''' example, Index 3 takes three MoveNext calls and lands on the fourth row. Zero or a
 	''' negative value stops at the first row. RowCount or more steps through every row, leaving
-	''' the cursor past the last one. The cost grows with Index because every call starts again
+	''' the cursor on the last row. The cost grows with Index because every call starts again
 	''' from the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

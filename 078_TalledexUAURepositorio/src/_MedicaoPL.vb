@@ -907,7 +907,7 @@ Public MustInherit Class _MedicaoPL
 		
 			'Seta o registro para o lastRecord
 			MyBase.Rewind()
-			For i As Integer = 0 to RowCount -1
+			For i As Integer = 0 to RowCount -2
 				MyBase.MoveNext()
 			Next 
 			

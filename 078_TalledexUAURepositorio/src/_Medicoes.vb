@@ -2082,12 +2082,12 @@ Public MustInherit Class _Medicoes
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or past RowCount steps RowCount times from the first row, which ends one
-		' step past the last row rather than on it.
+		' An Index at or past RowCount steps RowCount - 1 times from the first row, which ends
+		' on the last row.
 		If Index >= Me.RowCount Then
 			Dim loopIndex As Integer
 			MyBase.Rewind()
-			For loopIndex = 0 To Me.RowCount - 1
+			For loopIndex = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

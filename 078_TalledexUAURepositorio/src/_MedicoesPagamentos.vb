@@ -424,11 +424,11 @@ Public MustInherit Class _MedicoesPagamentos
 		'//////////////////////////////////////////////////////
 
 	Public Sub Item(ByVal Index As Integer)
-	  ' An index at or past RowCount rewinds, then moves RowCount times, which leaves the cursor
-	  ' past the last row.
+	  ' An index at or past RowCount rewinds, then moves RowCount - 1 times, which leaves the
+	  ' cursor on the last row.
 	  if Index >= Me.RowCount Then 'END
 	   Me.Rewind
-	   For i As Integer = 0 To Me.RowCount-1
+	   For i As Integer = 0 To Me.RowCount-2
 		 Me.MoveNext
 	   Next
 	   Return

@@ -338,9 +338,9 @@ Public MustInherit Class _MedicoesProjetadas
 	
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so each call costs up to RowCount moves.
-	''' An index at or past RowCount steps through every row and leaves the cursor after the last
-	''' one. Zero or a negative index leaves it on the first row. For example, Index 3 rewinds and
-	''' then moves three times, landing on the fourth row.
+	''' An index at or past RowCount steps through every row and leaves the cursor on the last row.
+	''' Zero or a negative index leaves it on the first row. For example, Index 3 rewinds and then
+	''' moves three times, landing on the fourth row.
 	''' </summary>
 	Public Overloads Sub Item(ByVal Index As Integer)
 		Dim Cont As Integer
@@ -349,7 +349,7 @@ Public MustInherit Class _MedicoesProjetadas
 
 			Call MyBase.Rewind()
 
-			For Cont = 0 To MyBase.RowCount - 1
+			For Cont = 0 To MyBase.RowCount - 2
 				Call MyBase.MoveNext()
 			Next
 

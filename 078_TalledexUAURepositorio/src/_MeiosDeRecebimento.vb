@@ -863,12 +863,12 @@ Public MustInherit Class _MeiosDeRecebimento
 	Public Sub Item(ByVal Index As Integer)
 
 		' This positions the cursor at the zero-based row Index. With 3 rows, Index 2 makes 2
-		' moves and lands on the third row. Index 5 makes 3 moves and leaves the cursor past the
+		' moves and lands on the third row. Index 5 makes 2 moves and leaves the cursor on the
 		' last row. Zero or a negative index rewinds to the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

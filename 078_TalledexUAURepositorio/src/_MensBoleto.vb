@@ -1408,13 +1408,12 @@ End Function
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With RowCount 3,
 ''' Index 1 makes one MoveNext and lands on the second row. Index 0 or any negative value stays on
-''' the first row. Index 3 or more makes three MoveNext calls and leaves the cursor past the last
-''' row.
+''' the first row. Index 3 or more makes two MoveNext calls and leaves the cursor on the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
     If Index >= Me.RowCount Then
         Me.Rewind()
-        For i As Integer = 0 To Me.RowCount - 1
+        For i As Integer = 0 To Me.RowCount - 2
             Me.MoveNext()
         Next
 

@@ -445,14 +445,14 @@ Public MustInherit Class _MensBoletoDetalhe
 	#Region "Where Clause"
 	''' <summary>
 	''' Positions the cursor by stepping from the first row. An Index of zero or less stays on
-	''' the first row. An Index at or past RowCount makes RowCount moves and ends past the last
-	''' row. Example: with 3 rows, Index 1 makes one move, and Index 5 makes three moves.
+	''' the first row. An Index at or past RowCount makes RowCount - 1 moves and ends on the
+	''' last row. Example: with 3 rows, Index 1 makes one move, and Index 5 makes two moves.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -712,14 +712,14 @@ Public MustInherit Class _ModVenCap
 
 #Region "Item by Index"
 	''' <summary>
-	''' Positions the cursor by walking from the first row. An index of RowCount or more moves past
-	''' the last row to EOF, and zero or a negative index stays on the first row. For example, Index
-	''' 2 calls MoveNext twice and lands on the third row.
+	''' Positions the cursor by walking from the first row. An index of RowCount or more moves to
+	''' the last row, and zero or a negative index stays on the first row. For example, Index 2
+	''' calls MoveNext twice and lands on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= me.RowCount then
 			me.Rewind()
-			For i As Integer = 0 To me.RowCount - 1
+			For i As Integer = 0 To me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -959,14 +959,14 @@ Public MustInherit Class _ModVenObr
 #Region "Dynamic Fields"
 
     Public Sub Item(ByVal Index As Int32)
-        ' An index at or past RowCount moves past the last row. The view then ends at EOF
-        ' instead of raising an error.
+        ' An index at or past RowCount moves to the last row. The view then ends on the
+        ' last row instead of raising an error.
         If Index >= MyBase.RowCount Then
             Dim i As Int32
 
             MyBase.Rewind()
 
-            For i = 0 To (MyBase.RowCount - 1)
+            For i = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

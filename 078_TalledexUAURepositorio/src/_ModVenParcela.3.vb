@@ -202,8 +202,8 @@ Partial Public MustInherit Class _ModVenParcela
 #Region "Item"
   ''' <summary>
   ''' Index is zero-based and is clamped to the loaded rows. Values of zero or less go to the
-  ''' first row. Values of RowCount or more step RowCount times from the first row, one step past
-  ''' the last row. For example, with RowCount 3 and Index 5, the cursor moves 3 times.
+  ''' first row. Values of RowCount or more step RowCount - 1 times from the first row, to the
+  ''' last row. For example, with RowCount 3 and Index 5, the cursor moves 2 times.
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
     Dim i As Integer
@@ -212,7 +212,7 @@ Partial Public MustInherit Class _ModVenParcela
 
       Me.Rewind()
 
-      For i = 0 To Me.RowCount - 1
+      For i = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
 

@@ -320,7 +320,7 @@ Public MustInherit Class _ModVenPlanoIdx
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index is
 	''' zero based: 2 gives two MoveNext calls and lands on the third row. Zero or a negative value
-	''' stays on the first row. A value of RowCount or more steps RowCount times, which goes past
+	''' stays on the first row. A value of RowCount or more steps RowCount - 1 times, which goes to
 	''' the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
@@ -328,7 +328,7 @@ Public MustInherit Class _ModVenPlanoIdx
 
 			Rewind()
 
-			For ind As Integer = 0 To RowCount - 1
+			For ind As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 

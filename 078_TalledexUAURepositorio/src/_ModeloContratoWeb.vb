@@ -633,14 +633,14 @@ Public MustInherit Class _ModeloContratoWeb
        ''' <summary>
        ''' This positions the cursor by zero-based index from the first row. Index 2 rewinds and
        ''' moves twice, landing on the third row. Zero or negative rewinds to the first row. An
-       ''' index of RowCount or more moves RowCount times, so with 3 rows and Index 5 it moves
-       ''' three times.
+       ''' index of RowCount or more moves RowCount - 1 times, so with 3 rows and Index 5 it
+       ''' moves twice.
        ''' </summary>
        Public Sub Item(Index As Integer)
            If Index >= MyBase.RowCount Then
                MyBase.Rewind()
 
-               For c As Integer = 0 To MyBase.RowCount - 1
+               For c As Integer = 0 To MyBase.RowCount - 2
                    MyBase.MoveNext()
                Next
 

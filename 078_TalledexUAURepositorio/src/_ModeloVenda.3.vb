@@ -459,15 +459,15 @@ Partial Public MustInherit Class _ModeloVenda
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. With
     ''' RowCount 3, Index 2 takes two MoveNext calls and lands on the third row. Index 5 (or 3)
-    ''' takes three calls and moves past the last row. Index 0 or a negative value stays on the
+    ''' takes two calls and moves to the last row. Index 0 or a negative value stays on the
     ''' first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index of RowCount or more is not an error. The cursor is walked past every row
-        ' instead.
+        ' An Index of RowCount or more is not an error. The cursor is walked to the last
+        ' row instead.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For rc As Integer = 0 To Me.RowCount - 1
+            For rc As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -762,12 +762,12 @@ Public MustInherit Class _ModeloVendaImposto
 
             Dim i As Integer
 
-            ' Indexes at or past RowCount move one step past the last row, and negative indexes go
-            ' to the first row. With RowCount 3, Index 2 does two MoveNext calls and lands on the
-            ' third row. Index 5 does three calls and ends past the last row.
+            ' Indexes at or past RowCount move to the last row, and negative indexes go to the
+            ' first row. With RowCount 3, Index 2 does two MoveNext calls and lands on the third
+            ' row. Index 5 does two calls and ends on the last row.
             If Index >= MyBase.RowCount Then
                 MyBase.Rewind()
-                For i = 0 To MyBase.RowCount - 1
+                For i = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
             ElseIf Index <= 0 Then

@@ -1222,13 +1222,13 @@ Public MustInherit Class _ModeloVendaSeguro
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, not by direct access. With RowCount
-    ''' 3, Index 1 rewinds and calls MoveNext once, and Index 5 calls MoveNext three times. Zero or
-    ''' any negative index stays on the position after Rewind.
+    ''' 3, Index 1 rewinds and calls MoveNext once, and Index 5 calls MoveNext twice. Zero or any
+    ''' negative index stays on the position after Rewind.
     ''' </summary>
     Public Sub [Item](ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MoveNext()
             Next
         Else

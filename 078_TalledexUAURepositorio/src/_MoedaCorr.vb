@@ -732,11 +732,11 @@ cmd.CommandText = UAUADODBUtil.CriaDeclaracaoParametros(cmd)
  
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount advances RowCount times from the first row, one step
-        ' beyond the last. For example, with 3 rows, Item(5) makes three moves.
+        ' An index at or past RowCount advances RowCount - 1 times from the first row, to
+        ' the last row. For example, with 3 rows, Item(5) makes two moves.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

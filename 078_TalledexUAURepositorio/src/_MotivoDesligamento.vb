@@ -859,14 +859,14 @@ End Class
 	''' <summary>
 	''' Positions are zero-based and the cursor always starts again from the first row. For example,
 	''' Index 2 means Rewind followed by two MoveNext calls, which lands on the third row. An Index
-	''' of RowCount or higher moves RowCount times, which leaves the cursor past the last row. Zero
-	''' and negative values stay on the first row.
+	''' of RowCount or higher moves RowCount - 1 times, which leaves the cursor on the last row.
+	''' Zero and negative values stay on the first row.
 	''' </summary>
 	Public Sub Item(Byval Index as Integer)
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i as Integer = 0 to MyBase.RowCount- 1
+			For i as Integer = 0 to MyBase.RowCount- 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -562,11 +562,11 @@ Public MustInherit Class _MotivoLic
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' When Index is RowCount or more, the loop moves RowCount times from the first row, so the
-        ' cursor ends past the last row and not on it. With no rows, only the rewind takes effect.
+        ' When Index is RowCount or more, the loop moves RowCount - 1 times from the first row, so
+        ' the cursor ends on the last row. With no rows, only the rewind takes effect.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -1146,11 +1146,11 @@ Public MustInherit Class _MovFunc
 
 		Dim i As Integer
 
-		' An index at or past RowCount calls MoveNext RowCount times from the first row. With
-		' 5 rows this makes five moves and leaves the cursor past the last row, not on it.
+		' An index at or past RowCount calls MoveNext RowCount - 1 times from the first row.
+		' With 5 rows this makes four moves and leaves the cursor on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -627,7 +627,7 @@ Public MustInherit Class _MovFuncLic
     End Function
 
 	''' <summary>
-	''' Index 0 or less selects the first row. Index at or beyond RowCount moves past the last row.
+	''' Index 0 or less selects the first row. Index at or beyond RowCount moves to the last row.
 	''' Otherwise the cursor steps from the start, so Index 2 gives Rewind plus two MoveNext, which
 	''' is the third row.
 	''' </summary>
@@ -636,9 +636,9 @@ Public MustInherit Class _MovFuncLic
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
-            ' MoveNext runs RowCount times from the start, leaving the cursor one position after
-            ' the last row.
-            For i As Integer = 0 To MyBase.RowCount - 1
+            ' MoveNext runs RowCount - 1 times from the start, leaving the cursor on the last
+            ' row.
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -478,17 +478,17 @@ Public MustInherit Class _MovFuncObra
 #Region "Indexer"
 
     ''' <summary>
-    ''' Moves the cursor rather than returning a row. An Index of RowCount or more moves past the
-    ''' last row, onto EOF. An Index of zero or less rests on the first row. Otherwise the cursor
-    ''' moves Index steps from the start, so Index 3 ends on the fourth row.
+    ''' Moves the cursor rather than returning a row. An Index of RowCount or more moves to the
+    ''' last row. An Index of zero or less rests on the first row. Otherwise the cursor moves
+    ''' Index steps from the start, so Index 3 ends on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Int32
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' Calling MoveNext RowCount times from the first row always lands past the end,
-            ' whatever Index was.
-            For i = 0 To Me.RowCount - 1
+            ' Calling MoveNext RowCount - 1 times from the first row always lands on the
+            ' last row, whatever Index was.
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1084,11 +1084,11 @@ Public MustInherit Class _MovFuncVinculo
     ''' </summary>
     Public Sub [Item](Index As Integer)
 		Dim lup as Integer
-        ' An Index at or past RowCount advances RowCount times from the first row. This leaves the
-        ' cursor past the last row instead of raising an error.
+        ' An Index at or past RowCount advances RowCount - 1 times from the first row. This leaves
+        ' the cursor on the last row instead of raising an error.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For lup = 0 To RowCount - 1
+            For lup = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -437,13 +437,13 @@ Public MustInherit Class _MovimentacaoFunc
     ''' <summary>
     ''' Positions are zero-based from the first row. For example, Index 2 rewinds and calls
     ''' MoveNext twice, which lands on the third row. Index 0 or a negative index stays on the
-    ''' first row. An index at or above RowCount calls MoveNext RowCount times, which leaves the
-    ''' cursor past the last row rather than on it.
+    ''' first row. An index at or above RowCount calls MoveNext RowCount - 1 times, which leaves
+    ''' the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
         Else

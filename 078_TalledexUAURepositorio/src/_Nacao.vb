@@ -1537,12 +1537,12 @@ Public MustInherit Class [_Nacao]
        ''' <summary>
        ''' Positions the cursor by stepping from the first row. An Index of 0 or less stays on the
        ''' first row. An Index from 1 to RowCount - 1 steps Index times, e.g. 3 lands on the fourth
-       ''' row. An Index of RowCount or more steps RowCount times and ends past the last row.
+       ''' row. An Index of RowCount or more steps RowCount - 1 times and ends on the last row.
        ''' </summary>
        Public Overloads Sub Item(ByVal Index As Integer)
            If Index >= MyBase.RowCount Then
                MyBase.Rewind()
-               For i As Integer = 0 To MyBase.RowCount - 1
+               For i As Integer = 0 To MyBase.RowCount - 2
                    MyBase.MoveNext()
                Next
            ElseIf Index <= 0 Then

@@ -936,13 +936,14 @@ Public MustInherit Class _NaturezaJur
     ''' <summary>
     ''' This moves the cursor to the zero-based row Index by rewinding and then stepping forward.
     ''' Index 2 rewinds and calls MoveNext twice, landing on the third row. Index 0 or any negative
-    ''' value stays on the first row. Index &gt;= RowCount steps RowCount times from the first row.
+    ''' value stays on the first row. Index &gt;= RowCount steps RowCount - 1 times from the first
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

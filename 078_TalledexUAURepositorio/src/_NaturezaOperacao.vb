@@ -719,11 +719,11 @@ Inherits SqlClientEntity
     End Class
     'Método para ir para o registro idex
     Public Sub Item(Index As Integer)
-        ' Rewind and then RowCount moves take the cursor past the last row, so any index at or
-        ' beyond RowCount leaves no current row.
+        ' Rewind and then RowCount - 1 moves take the cursor to the last row, so any index at
+        ' or beyond RowCount leaves the last row current.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -576,12 +576,12 @@ Public MustInherit Class _NaturezaOperacaoNFe
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. Index 2
     ''' steps twice and lands on the third row. Index 0 or below stays on the first row. Index equal
-    ''' to or above RowCount steps RowCount times and ends one past the last row.
+    ''' to or above RowCount steps RowCount - 1 times and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For I As Integer = 0 To RowCount - 1
+            For I As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

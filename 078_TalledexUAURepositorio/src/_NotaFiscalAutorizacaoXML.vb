@@ -805,15 +805,15 @@ Public MustInherit Class _NotaFiscalAutorizacaoXML
 	#Region "Where Methods"
 	''' <summary>
 	''' Moves to a row by stepping from the rewound position, so the cost grows with Index.
-	''' Index &lt;= 0 only rewinds, and Index &gt;= RowCount steps RowCount times, one past the
-	''' last row. With 3 rows, Item(2) steps twice to the third row, and Item(5) steps three
-	''' times to the end.
+	''' Index &lt;= 0 only rewinds, and Index &gt;= RowCount steps RowCount - 1 times, to the
+	''' last row. With 3 rows, Item(2) steps twice to the third row, and Item(5) steps twice,
+	''' also to the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i as Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount -1
+			For i = 0 To Me.RowCount -2
 				Me.MoveNext
 			Next 
 		Else

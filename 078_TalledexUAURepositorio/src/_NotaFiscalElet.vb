@@ -872,12 +872,12 @@ Public MustInherit Class _NotaFiscalElet
 
 		' This moves the cursor to the row at zero-based Index by rewinding and stepping
 		' forward one row at a time, so the cost grows with Index. An Index at or past
-		' RowCount steps RowCount times and leaves the cursor after the last row. With 5 rows,
-		' Item(2) stops on the third row and Item(9) ends past the fifth. With 0 rows the loop
-		' does not run and the cursor stays rewound.
+		' RowCount steps RowCount - 1 times and leaves the cursor on the last row. With 5
+		' rows, Item(2) stops on the third row and Item(9) ends on the fifth. With 0 rows the
+		' loop does not run and the cursor stays rewound.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -1416,19 +1416,19 @@ Public MustInherit Class _NotaFiscalEndereco
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. An
     ''' Index at or below 0 selects the first row. With 5 rows, Index 3 rewinds and calls
-    ''' MoveNext three times, landing on the fourth row. Index 7 calls MoveNext five times, one
-    ''' step beyond the last row.
+    ''' MoveNext three times, landing on the fourth row. Index 7 calls MoveNext four times, to
+    ''' the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
         Dim i As Integer
 
-        ' An Index at or past RowCount steps RowCount times from the first row, whatever its
-        ' value.
+        ' An Index at or past RowCount steps RowCount - 1 times from the first row, whatever
+        ' its value.
         If Index >= Me.RowCount Then
             MyBase.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -679,14 +679,15 @@ Private _aggregateClause As AggregateClause = Nothing
 
     ''' <summary>
     ''' Moves to the zero-based row Index by rewinding and stepping forward. Index 3 gives three
-    ''' MoveNext calls and lands on the fourth row. An Index at or above RowCount steps RowCount
-    ''' times, leaving the cursor past the last row. An Index of 0 or below stays on the first row.
+    ''' MoveNext calls and lands on the fourth row. An Index at or above RowCount steps
+    ''' RowCount - 1 times, leaving the cursor on the last row. An Index of 0 or below stays on the
+    ''' first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                     Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -129,12 +129,12 @@ Partial Public MustInherit Class _NotaFiscalEntTotalProduto
     ''' <summary>
     ''' This positions the cursor by walking from the first row, so the cost grows with Index. With
     ''' RowCount = 3: Index 2 makes two MoveNext calls and lands on the third row. Index 5 makes
-    ''' three calls and ends past the last row. Index 0 or below stays on the first row.
+    ''' two calls and ends on the last row. Index 0 or below stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next i
         ElseIf Index <= 0 Then

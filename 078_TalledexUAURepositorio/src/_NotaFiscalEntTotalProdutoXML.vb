@@ -720,9 +720,9 @@ Public MustInherit Class _NotaFiscalEntTotalProdutoXML
         
         ''' <summary>
         ''' This positions the cursor by counting moves from the first row. An index of zero or less
-        ''' stays on the first row. An index of RowCount or more moves once per row, leaving the
-        ''' last row behind. Example: Index 3 rewinds and then moves three times, landing on the
-        ''' fourth row.
+        ''' stays on the first row. An index of RowCount or more moves once per row after the first,
+        ''' leaving the cursor on the last row. Example: Index 3 rewinds and then moves three times,
+        ''' landing on the fourth row.
         ''' </summary>
         Public Overloads Sub Item(ByVal Index As Integer)
 
@@ -730,7 +730,7 @@ Public MustInherit Class _NotaFiscalEntTotalProdutoXML
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I = 0 To MyBase.RowCount - 1
+            For I = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

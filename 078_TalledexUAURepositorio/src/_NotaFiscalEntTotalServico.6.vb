@@ -177,10 +177,10 @@ End Function
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 ' An out-of-range index is not an error. Any Index of RowCount or more rewinds and
-' then moves forward RowCount times, which goes one step beyond the last row.
+' then moves forward RowCount - 1 times, which goes to the last row.
 If Index >= Me.RowCount Then
 Me.Rewind()
-For ind As Integer = 0 To Me.RowCount - 1
+For ind As Integer = 0 To Me.RowCount - 2
 	Me.MoveNext()
 Next
 Exit Sub

@@ -1011,14 +1011,14 @@ cmd.Parameters(Parameters.Identificador_nfets.Name).Direction = gblt_UAUADODB.Pa
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so each call costs Index moves.
     ''' An Index of 0 or below lands on the first row. An Index at or above RowCount steps
-    ''' RowCount times and ends past the last row. With RowCount 3, Item(2) stops on the third
-    ''' row and Item(5) ends past it.
+    ''' RowCount - 1 times and ends on the last row. With RowCount 3, Item(2) stops on the
+    ''' third row and Item(5) ends on it too.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

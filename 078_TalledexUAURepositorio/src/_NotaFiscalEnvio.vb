@@ -258,12 +258,12 @@ Public MustInherit Class _NotaFiscalEnvio
 
 	Public Sub Item(ByVal Index As Integer)
 
-		' Index is zero-based. An Index of RowCount or more moves past the last row. An Index of
+		' Index is zero-based. An Index of RowCount or more moves to the last row. An Index of
 		' zero or less stays on the first row. For example, Index 2 rewinds and moves twice,
 		' landing on the third row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For count As Integer = 0 To Me.RowCount - 1
+			For count As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1143,8 +1143,8 @@ Public MustInherit Class _NotaFiscalLoteNFe
 		''' <summary>
 		''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the
 		''' cost grows with Index. An Index of zero or less lands on the first row. An Index at or
-		''' past RowCount steps RowCount times, leaving the cursor after the last row. With RowCount
-		''' 3, Index 2 takes two MoveNext calls and Index 5 takes three.
+		''' past RowCount steps RowCount - 1 times, leaving the cursor on the last row. With
+		''' RowCount 3, Index 2 takes two MoveNext calls and Index 5 takes two.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 		
@@ -1153,7 +1153,7 @@ Public MustInherit Class _NotaFiscalLoteNFe
 			If (Index >= Me.RowCount) Then
 				Rewind
 		
-				For i = 0 to Me.RowCount - 1
+				For i = 0 to Me.RowCount - 2
 					MoveNext
 				Next
 		

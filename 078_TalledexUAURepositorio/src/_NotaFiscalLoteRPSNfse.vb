@@ -749,15 +749,15 @@ Partial Public MustInherit Class _NotaFiscalLoteRPSNfse
 
 	''' <summary>
 	''' Positions the cursor at the zero-based row Index. Index 0 or less goes to the first row.
-	''' Index equal to or greater than RowCount moves past the last row. With RowCount 3, Index 2
-	''' needs two MoveNext calls to reach the third row, while Index 5 needs three calls and leaves
-	''' the cursor after the last row.
+	''' Index equal to or greater than RowCount moves to the last row. With RowCount 3, Index 2
+	''' needs two MoveNext calls to reach the third row, while Index 5 needs two calls and leaves
+	''' the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

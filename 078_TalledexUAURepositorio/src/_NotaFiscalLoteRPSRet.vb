@@ -861,14 +861,13 @@ End Sub
 ''' <summary>
 ''' Positions the view by stepping from the first row, so the cost grows with Index. The
 ''' index is zero-based: with RowCount 3, Index 2 ends on the third row, Index 0 or any
-''' negative value stays on the first row, and Index 3 or more steps past the last row to
-''' EOF.
+''' negative value stays on the first row, and Index 3 or more steps to the last row.
 ''' </summary>
 Public Sub Item(ByVal Index As Int32)
 Dim iRecIndex As Integer
 If Index >= MyBase.RowCount Then 
 Me.Rewind()
-For iRecIndex = 0 To Me.RowCount - 1
+For iRecIndex = 0 To Me.RowCount - 2
 	Me.MoveNext()
 Next
 else

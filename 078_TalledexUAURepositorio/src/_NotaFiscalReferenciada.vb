@@ -333,15 +333,15 @@ Public MustInherit Class _NotaFiscalReferenciada
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. Index
-    ''' at or below zero stays on the first row, and Index at or beyond RowCount steps RowCount
+    ''' at or below zero stays on the first row, and Index at or beyond RowCount steps RowCount - 1
     ''' times. Example: RowCount 5, Index 2 gives two MoveNext calls and lands on the third row;
-    ''' Index 9 gives five.
+    ''' Index 9 gives four.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2204,14 +2204,14 @@ End Function
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward.
 ''' Index 2 makes two MoveNext calls and lands on the third row. Zero or a negative Index
-''' stays on the first row. An Index at or past RowCount steps once per loaded row, which
-''' leaves the cursor past the last row.
+''' stays on the first row. An Index at or past RowCount steps once per loaded row after
+''' the first, which leaves the cursor on the last row.
 ''' </summary>
 Public Sub Item(byVal Index as integer)
 If Index >= MyBase.RowCount Then
 	MyBase.Rewind()
 	dim i as integer
-	for i = 0 to MyBase.RowCount - 1
+	for i = 0 to MyBase.RowCount - 2
 		MyBase.MoveNext()
 	Next
 ElseIf Index <= 0 Then

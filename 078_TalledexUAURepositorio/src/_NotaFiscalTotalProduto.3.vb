@@ -69,12 +69,12 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
     ''' three rows, Item(2) rewinds and moves twice, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past the end steps RowCount times from the first row. This leaves the
-        ' cursor past the last row (EOF) instead of raising an error. With three rows, Item(5)
-        ' moves three times and stops at EOF. With no rows the loop runs zero times.
+        ' An index at or past the end steps RowCount - 1 times from the first row. This leaves
+        ' the cursor on the last row instead of raising an error. With three rows, Item(5)
+        ' moves twice and stops on the last row. With no rows the loop runs zero times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -102,11 +102,12 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' When Index is at or past the end, the cursor steps RowCount times from the first
-        ' row. With RowCount 3 and Index 5, three MoveNext calls leave it after the last row.
+        ' When Index is at or past the end, the cursor steps RowCount - 1 times from the
+        ' first row. With RowCount 3 and Index 5, two MoveNext calls leave it on the last
+        ' row.
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Exit Sub

@@ -135,12 +135,12 @@ Partial Public MustInherit Class _NotasFiscais
 	''' means a rewind and then three MoveNext calls, which reaches the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or beyond RowCount does not fail; it advances RowCount times from the first
-		' row.
+		' An index at or beyond RowCount does not fail; it advances RowCount - 1 times from the
+		' first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -706,14 +706,14 @@ End Class
 #Region "Navegação"
             ''' <summary>
             ''' Positions the cursor by stepping forward from the first row. An index of zero or
-            ''' less lands on the first row. An index of RowCount or more moves RowCount times,
-            ''' which is past the last row. For example, with 3 rows, Item(1) moves once and stops
-            ''' on the second row.
+            ''' less lands on the first row. An index of RowCount or more moves RowCount - 1
+            ''' times, which reaches the last row. For example, with 3 rows, Item(1) moves once
+            ''' and stops on the second row.
             ''' </summary>
             Public Sub Item(Index As Integer)
                 If Index >= RowCount Then
                     Rewind()
-                    For i As Integer = 0 To RowCount - 1
+                    For i As Integer = 0 To RowCount - 2
                         MoveNext()
                     Next i
                 ElseIf Index <= 0 Then

@@ -190,11 +190,11 @@ Partial Public MustInherit Class _NotasFiscaisEnt
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount takes RowCount steps, one beyond the last row index.
-        ' With RowCount 3 and Index 5, MoveNext runs three times.
+        ' An index at or past RowCount takes RowCount - 1 steps, to the last row index.
+        ' With RowCount 3 and Index 5, MoveNext runs twice.
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -530,13 +530,13 @@ Public MustInherit Class _NotasFiscaisEntArquivosXML
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so cost grows with Index. An
     ''' Index of 3 makes three MoveNext calls and lands on the fourth row. An Index of zero or
-    ''' less stays on the first row. An Index of RowCount or more steps past the last row.
+    ''' less stays on the first row. An Index of RowCount or more steps to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MoveNext()
             Next
 

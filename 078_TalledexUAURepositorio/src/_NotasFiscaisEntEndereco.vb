@@ -1263,12 +1263,12 @@ Public MustInherit Class _NotasFiscaisEntEndereco
 
         Dim Indice As Integer
 
-        ' An Index at or beyond RowCount moves forward from the first row RowCount times,
-        ' ending one step past the last row. For example, with RowCount 5 and Index 7,
-        ' MoveNext runs 5 times.
+        ' An Index at or beyond RowCount moves forward from the first row RowCount - 1
+        ' times, ending on the last row. For example, with RowCount 5 and Index 7,
+        ' MoveNext runs 4 times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For Indice = 0 To Me.RowCount - 1
+            For Indice = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -971,12 +971,12 @@ Public MustInherit Class _NotasFiscaisEntObsLanc
 	''' landing on the third row. Zero or a negative Index stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or past RowCount steps RowCount times from the first row, which leaves the
-		' cursor past the last row.
+		' An Index at or past RowCount steps RowCount - 1 times from the first row, which leaves
+		' the cursor on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

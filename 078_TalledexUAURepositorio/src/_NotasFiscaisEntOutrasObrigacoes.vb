@@ -642,12 +642,12 @@ Public MustInherit Class _NotasFiscaisEntOutrasObrigacoes
     ''' The cursor is walked from the start on every call, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' Index counts from zero. An Index at or past RowCount steps RowCount times from the
-        ' start, so 3 rows and Index 5 give three MoveNext calls. Zero or a negative Index only
-        ' rewinds, and Index 2 gives two MoveNext calls.
+        ' Index counts from zero. An Index at or past RowCount steps RowCount - 1 times from
+        ' the start, so 3 rows and Index 5 give two MoveNext calls. Zero or a negative Index
+        ' only rewinds, and Index 2 gives two MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -715,11 +715,10 @@ Public MustInherit Class _NotasFiscaisEntStatus
     ''' on the third row. Zero or a negative index stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps RowCount times from the start, which is one step
-        ' more than needed to reach the last row.
+        ' An index at or past RowCount steps RowCount - 1 times from the start.
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To (RowCount - 1)
+            For i As Integer = 0 To (RowCount - 2)
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1169,13 +1169,13 @@ End Sub
     ''' <summary>
     ''' Positions the cursor by index, counting from the first row. An Index of 0 or below
     ''' rewinds to the first row. An Index of 3 rewinds and moves three times, landing on the
-    ''' fourth row. An Index equal to or above RowCount moves RowCount times, which ends after
-    ''' the last row. Every call walks from the start, so the cost grows with the index.
+    ''' fourth row. An Index equal to or above RowCount moves RowCount - 1 times, which ends
+    ''' on the last row. Every call walks from the start, so the cost grows with the index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2210,13 +2210,13 @@ End Class
    	''' <summary>
    	''' Moves the cursor to the zero-based row Index. With 5 rows, Index 2 rewinds and moves
    	''' next twice, stopping on the third row. An Index of 0 or less stops on the first row. An
-   	''' Index of 5 or more moves next 5 times and leaves the cursor at EOF.
+   	''' Index of 5 or more moves next 4 times and leaves the cursor on the last row.
    	''' </summary>
    	Sub Item(Index As Integer)
            Dim i As Integer
 	    If Index >= Me.RowCount() Then
                Me.Rewind()
-               For i = 0 To Me.RowCount() - 1
+               For i = 0 To Me.RowCount() - 2
                    Me.MoveNext()
                Next 
 	    ElseIf Index <= 0 Then

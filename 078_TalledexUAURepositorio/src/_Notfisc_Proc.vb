@@ -480,11 +480,11 @@ End Function
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
-       ' An Index at or past RowCount steps RowCount times, leaving the cursor past the last row.
+       ' An Index at or past RowCount steps RowCount - 1 times, leaving the cursor on the last row.
        If index >= Me.RowCount Then
            Rewind()
 
-           For i As Integer = 0 To Me.RowCount - 1
+           For i As Integer = 0 To Me.RowCount - 2
                MoveNext()
            Next
 

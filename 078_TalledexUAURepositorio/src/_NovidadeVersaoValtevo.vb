@@ -1078,14 +1078,14 @@ End Function
    End Function
 
    Public Sub Item(ByVal Index As Integer)
-       ' An Index at or past RowCount rewinds and then steps once per row, which leaves the
-       ' cursor past the last row. Zero or a negative Index lands on the first row. Any other
-       ' value moves Index steps from the first row; for example, Index 2 with five rows ends on
-       ' the third row.
+       ' An Index at or past RowCount rewinds and then steps once per row after the first, which
+       ' leaves the cursor on the last row. Zero or a negative Index lands on the first row. Any
+       ' other value moves Index steps from the first row; for example, Index 2 with five rows
+       ' ends on the third row.
        If Index >= Me.RowCount Then
            Rewind()
 
-           For i As Integer = 0 To Me.RowCount - 1
+           For i As Integer = 0 To Me.RowCount - 2
                Me.MoveNext()
            Next
        Else                

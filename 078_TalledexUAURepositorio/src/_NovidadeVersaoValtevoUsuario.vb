@@ -790,8 +790,8 @@ Public MustInherit Class _NovidadeVersaoValtevoUsuario
 
     ''' <summary>
     ''' Moves the cursor by rewinding and then stepping forward. With RowCount 3, Index 2 makes two
-    ''' moves and lands on the third row. Index 5 makes three moves, one for each row, starting from
-    ''' the first. An Index of zero or below stays on the first row.
+    ''' moves and lands on the third row. Index 5 makes two moves, one for each row after the first,
+    ''' starting from the first. An Index of zero or below stays on the first row.
     ''' </summary>
     Public Sub Item(Index as Integer)
 
@@ -799,7 +799,7 @@ Public MustInherit Class _NovidadeVersaoValtevoUsuario
 
         If Index >= Me.RowCount Then
             Me.Rewind
-            For i = 0 to me.RowCount - 1
+            For i = 0 to me.RowCount - 2
                 me.MoveNext
             Next
             Return

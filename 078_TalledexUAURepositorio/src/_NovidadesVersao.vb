@@ -1179,14 +1179,14 @@ Public MustInherit Class _NovidadesVersao
 	''' <summary>
 	''' Positions the cursor by counting rows from the start. An index of 0 or less stays on the
 	''' first row. Index 2 moves twice and lands on the third row. An index of RowCount or more
-	''' moves RowCount times and leaves the cursor past the last row.
+	''' moves RowCount - 1 times and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

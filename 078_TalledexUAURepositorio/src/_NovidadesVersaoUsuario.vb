@@ -355,14 +355,14 @@ Public MustInherit Class _NovidadesVersaoUsuario
 
     ''' <summary>
     ''' Repositions the cursor by rewinding and then moving forward, so every call costs Index steps
-    ''' from the first row. With RowCount = 3 and Index = 5, it moves 3 times and ends past the last
+    ''' from the first row. With RowCount = 3 and Index = 5, it moves 2 times and ends on the last
     ''' row. With Index = 2, it moves twice and lands on the third row. Zero or a negative Index
     ''' leaves the cursor on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To (Me.RowCount - 1)
+            For i As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
         Else

@@ -240,12 +240,12 @@ Public MustInherit Class _NumControl
 	Public Sub Item(ByVal Index As Integer)
 		Dim nI As Integer
 
-		' An Index at or beyond RowCount steps RowCount times from the first row, ending one step
-		' past the last row. For example, with 3 rows, Index 5 makes 3 moves, while Index 2 makes
-		' 2 moves and lands on the third row. Zero or negative values stay on the first row.
+		' An Index at or beyond RowCount steps RowCount - 1 times from the first row, ending on
+		' the last row. For example, with 3 rows, Index 5 makes 2 moves, while Index 2 makes 2
+		' moves and lands on the third row. Zero or negative values stay on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For nI = 0 To Me.RowCount - 1
+			For nI = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

@@ -321,13 +321,13 @@ Public MustInherit Class _ObrUsr
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For example,
     ''' Index 3 makes three MoveNext calls and lands on the fourth row. Index at or beyond RowCount
-    ''' leaves the cursor past the last row, and Index 0 or below leaves it on the first row.
+    ''' leaves the cursor on the last row, and Index 0 or below leaves it on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -1179,13 +1179,13 @@ Public MustInherit Class _ObrUsrPerm
     ''' <summary>
     ''' This moves the cursor to a 0-based row. Index 2 rewinds and calls MoveNext twice,
     ''' landing on the third row. Index 0 or a negative index stays on the first row. An Index
-    ''' at or above RowCount calls MoveNext RowCount times, one more than is needed to reach the
-    ''' last row; for example, 3 rows and Index 5 give 3 moves.
+    ''' at or above RowCount calls MoveNext RowCount - 1 times; for example, 3 rows and Index 5
+    ''' give 2 moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For count As Integer = 0 To Me.RowCount - 1
+            For count As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -744,11 +744,11 @@ Public MustInherit Class _ObraAprovacoes
     ''' starts again from the rewound position, so the number of steps grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
-        ' An Index of RowCount or more steps exactly RowCount times. With 3 rows, Index 3 and
-        ' Index 10 both make 3 moves, one past the third row.
+        ' An Index of RowCount or more steps exactly RowCount - 1 times. With 3 rows, Index 3
+        ' and Index 10 both make 2 moves, on the third row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For c as Integer = 0 To Me.RowCount - 1
+            For c as Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else If Index <= 0 Then

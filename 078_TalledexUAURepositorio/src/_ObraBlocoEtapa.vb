@@ -466,11 +466,11 @@ Public MustInherit Class _ObraBlocoEtapa
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
-	   ' An index at or past RowCount moves RowCount times from the start. With 5 rows, Item(9)
-	   ' ends after the last row, at EOF.
+	   ' An index at or past RowCount moves RowCount - 1 times from the start. With 5 rows,
+	   ' Item(9) ends on the last row.
 	   If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For intTmp As Integer = 0 To MyBase.RowCount - 1
+			For intTmp As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -348,15 +348,14 @@ Public MustInherit Class _ObraConfigPgto
     ''' <summary>
     ''' Positions the cursor by stepping from the first row. Index 2 rewinds and calls MoveNext
     ''' twice, landing on the third row. Zero or a negative index leaves the cursor on the first
-    ''' row. An index of RowCount or more moves past the last row.
+    ''' row. An index of RowCount or more moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim j As Integer
-        ' Stepping RowCount times from the first row leaves the cursor after the last row, not on
-        ' it.
+        ' Stepping RowCount - 1 times from the first row leaves the cursor on the last row.
         If Index >= MyBase.RowCount Then
             Me.Rewind()
-            For j = 0 To MyBase.RowCount - 1
+            For j = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -1424,7 +1424,7 @@ Public MustInherit Class _ObraEmpreendedor
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Zero or
     ''' a negative index leaves it on the first row. An index at or beyond RowCount steps
-    ''' RowCount times, which ends after the last row. For example, Index 2 gives Rewind
+    ''' RowCount - 1 times, which ends on the last row. For example, Index 2 gives Rewind
     ''' followed by two MoveNext calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -1432,7 +1432,7 @@ Public MustInherit Class _ObraEmpreendedor
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

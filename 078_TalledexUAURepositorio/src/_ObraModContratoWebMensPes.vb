@@ -1185,16 +1185,16 @@ Public MustInherit Class _ObraModContratoWebMensPes
 
     ''' <summary>
     ''' Positions the cursor by row index, clamping out-of-range values instead of failing.
-    ''' Index at or past RowCount rewinds and then calls MoveNext once per row, so it ends past
-    ''' the last row. Index of zero or less stops at the rewound position. Otherwise it moves
-    ''' forward Index times. For example, Index 2 with 5 rows gives two MoveNext calls after the
-    ''' rewind, landing on the third row.
+    ''' Index at or past RowCount rewinds and then calls MoveNext once per row after the first,
+    ''' so it ends on the last row. Index of zero or less stops at the rewound position.
+    ''' Otherwise it moves forward Index times. For example, Index 2 with 5 rows gives two
+    ''' MoveNext calls after the rewind, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         
         If Index >= MyBase.Rowcount Then
             MyBase.Rewind
-            For i As Integer = 0 To MyBase.Rowcount - 1
+            For i As Integer = 0 To MyBase.Rowcount - 2
                 MyBase.MoveNext
             Next
             Return

@@ -557,12 +557,12 @@ Public MustInherit Class _ObraModContratoWebMensProd
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' When Index is RowCount or more, the cursor moves RowCount steps from the first row,
-        ' which is one step past the last row. With RowCount 0, this branch runs for Index 0,
-        ' and the loop from 0 to -1 does nothing.
+        ' When Index is RowCount or more, the cursor moves RowCount - 1 steps from the first
+        ' row, which reaches the last row. With RowCount 0, this branch runs for Index 0, and
+        ' the loop from 0 to -2 does nothing.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1048,7 +1048,7 @@ End Property
        ' Move to last record.
        If (Index >= Me.RowCount) Then
            Me.Rewind()
-           For i = 0 To (Me.RowCount - 1)
+           For i = 0 To (Me.RowCount - 2)
                Me.MoveNext()
            Next
 

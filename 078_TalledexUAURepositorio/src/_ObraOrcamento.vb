@@ -312,14 +312,14 @@ Public MustInherit Class _ObraOrcamento
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. For example, Index 2 means Rewind and then two
 	''' MoveNext calls, which lands on the third row. An Index of zero or less stays on the first
-	''' row. An Index of RowCount or more steps past the last row.
+	''' row. An Index of RowCount or more steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		Dim iCount As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For iCount = 0 To MyBase.RowCount - 1
+			For iCount = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -789,7 +789,7 @@ Public MustInherit Class _ObraParametroProposta
 		' Maior que a qtde de linhas, vai pro fim da fila...
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For _Count = 0 to MyBase.RowCount - 1
+			For _Count = 0 to MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -2334,11 +2334,11 @@ Public MustInherit Class _ObraRH
 	''' </summary>
 	Public Sub Item( ByVal Index As Integer ) 
 
-		' An index at or past RowCount steps RowCount times from the first row and so ends past
-		' the last row. With RowCount 3 and Index 5, there are three MoveNext calls after Rewind.
+		' An index at or past RowCount steps RowCount - 1 times from the first row and so ends on
+		' the last row. With RowCount 3 and Index 5, there are two MoveNext calls after Rewind.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1 Step 1
+			For i As Integer = 0 To Me.RowCount - 2 Step 1
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then 

@@ -862,15 +862,15 @@ Public MustInherit Class _ObraResponsavel
 
     ''' <summary>
     ''' Moves the cursor by position. Index &lt;= 0 leaves it on the first row. Index &gt;=
-    ''' RowCount moves past the last row to EOF. Example: with RowCount = 3, Index 5 calls
-    ''' MoveNext 3 times from the first row and ends on EOF, while Index 2 stops on the third
+    ''' RowCount moves to the last row. Example: with RowCount = 3, Index 5 calls MoveNext 2
+    ''' times from the first row and ends on the last row, while Index 2 stops on the third
     ''' row.
     ''' </summary>
     Public Sub Item (ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind
-            For i As Integer = 0 To MyBase.RowCount -1
+            For i As Integer = 0 To MyBase.RowCount -2
                 MyBase.MoveNext()
             Next
         Else

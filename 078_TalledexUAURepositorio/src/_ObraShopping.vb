@@ -520,9 +520,9 @@ end Function
 
 ''' <summary>
 ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 0 or
-''' negative lands on the first row. Index &gt;= RowCount steps RowCount times from the first
-''' row, past the last one. Example: with RowCount 5, Index 3 gives Rewind plus 3 MoveNext (the
-''' fourth row), and Index 7 gives 5 MoveNext. Each call costs steps linear in Index.
+''' negative lands on the first row. Index &gt;= RowCount steps RowCount - 1 times from the
+''' first row, to the last row. Example: with RowCount 5, Index 3 gives Rewind plus 3 MoveNext
+''' (the fourth row), and Index 7 gives 4 MoveNext. Each call costs steps linear in Index.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
@@ -530,7 +530,7 @@ Public Sub Item(ByVal Index As Integer)
 
         MyBase.Rewind()
 
-        For I As Integer = 0 To (MyBase.RowCount - 1)
+        For I As Integer = 0 To (MyBase.RowCount - 2)
             MyBase.MoveNext()
         Next
 

@@ -280,13 +280,13 @@ Public MustInherit Class _ObraSuprimentos
 	''' <summary>
 	''' Positions the cursor by stepping from the first row. An index of 0 or less stays on the
 	''' first row. An index of 3 calls MoveNext three times and lands on the fourth row. An index of
-	''' RowCount or more steps RowCount times, one beyond the last row.
+	''' RowCount or more steps RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

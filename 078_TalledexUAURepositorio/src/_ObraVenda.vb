@@ -681,12 +681,12 @@ Public MustInherit Class _ObraVenda
 	''' <summary>
 	''' Positions the cursor by zero-based index. Index 2 makes two MoveNext calls from the first
 	''' row and lands on the third. An Index of zero or less stays on the first row. An Index at or
-	''' above RowCount makes RowCount moves, ending one past the last row.
+	''' above RowCount makes RowCount - 1 moves, ending on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For x As Integer = 0 To Me.RowCount - 1
+			For x As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -963,11 +963,10 @@ Dim sqlFields As Text.StringBuilder = New Text.StringBuilder
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             
-            ' An index at or past RowCount steps past every row, leaving the cursor after the
-            ' last one.
+            ' An index at or past RowCount steps to the last row, leaving the cursor there.
             Me.Rewind()
             
-            For n As Integer = 0 To Me.RowCount - 1
+            For n As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             

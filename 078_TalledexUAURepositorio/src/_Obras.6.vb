@@ -147,12 +147,12 @@ Partial Public MustInherit Class _Obras
     ''' <param name="Index"></param>Indice da linha que deve ser selecionada.
 	''' <remarks></remarks>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past the row count rewinds and then moves forward once per row, which
-		' carries the cursor beyond the last row rather than onto it.
+		' An index at or past the row count rewinds and then moves forward once per row after
+		' the first, which carries the cursor to the last row.
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind()
 
-			For i As Integer = 0 To (MyBase.RowCount - 1)
+			For i As Integer = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -654,11 +654,11 @@ Partial Public MustInherit Class _ObrasConfig
 
         ' The row is found by rewinding and stepping forward, so the cost grows with the index.
         ' For example, Index 3 means Rewind and then three MoveNext calls. Zero or negative means
-        ' Rewind only. An index at or past RowCount is clamped to RowCount steps, so RowCount 5
-        ' with Index 9 gives five MoveNext calls.
+        ' Rewind only. An index at or past RowCount is clamped to RowCount - 1 steps, so RowCount
+        ' 5 with Index 9 gives four MoveNext calls.
         If Index >= RowCount Then
             Rewind()
-            Dim i As Integer = RowCount - 1
+            Dim i As Integer = RowCount - 2
 
             For ix As Integer = 0 To i
                 MoveNext()

@@ -1122,13 +1122,13 @@ Public MustInherit Class _Ocorrencia
 
 		Dim i As Integer
 
-		' An index at or past RowCount steps forward RowCount times from the first row, so
-		' every row is passed. For example, RowCount 3 with Index 5 gives three MoveNext
-		' calls.
+		' An index at or past RowCount steps forward RowCount - 1 times from the first
+		' row, so every row is visited. For example, RowCount 3 with Index 5 gives two
+		' MoveNext calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

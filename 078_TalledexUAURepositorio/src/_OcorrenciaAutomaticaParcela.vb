@@ -472,13 +472,13 @@ Public MustInherit Class _OcorrenciaAutomaticaParcela
 
     ''' <summary>
     ''' Positions are zero-based: Index 2 rewinds and calls MoveNext twice, landing on the third
-    ''' row. A negative Index is treated as 0. An Index at or past RowCount moves past the last row.
+    ''' row. A negative Index is treated as 0. An Index at or past RowCount moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If (Index >= MyBase.RowCount) Then
             Me.Rewind()
-            For i as Integer = 0 To (MyBase.RowCount - 1)
+            For i as Integer = 0 To (MyBase.RowCount - 2)
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -754,12 +754,12 @@ Public MustInherit Class _OcorrenciaDiarioObra
     ''' <summary>
     ''' Positions the cursor by walking from the first row. An Index of zero or less stays on the
     ''' first row. An Index of 2 calls MoveNext twice and lands on the third row. An Index at or
-    ''' past RowCount calls MoveNext RowCount times, which moves past the last row.
+    ''' past RowCount calls MoveNext RowCount - 1 times, which moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

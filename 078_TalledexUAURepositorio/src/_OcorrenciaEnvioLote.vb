@@ -474,13 +474,13 @@ Public MustInherit Class _OcorrenciaEnvioLote
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. For
 	''' example, Index 3 rewinds and calls MoveNext three times. Index 0 or less stays at the
-	''' rewound position. Index at or above RowCount steps RowCount times.
+	''' rewound position. Index at or above RowCount steps RowCount - 1 times.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

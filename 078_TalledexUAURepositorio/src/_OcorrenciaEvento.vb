@@ -484,14 +484,14 @@ Public MustInherit Class _OcorrenciaEvento
     ''' <summary>
     ''' Positions the cursor by walking forward from the first row, so the cost grows with
     ''' Index. Index 0 or below lands on the first row. Index 3 makes three moves and lands on
-    ''' the fourth row. An Index of RowCount or more makes RowCount moves, one past the last
+    ''' the fourth row. An Index of RowCount or more makes RowCount - 1 moves, to the last
     ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1053,16 +1053,16 @@ Public MustInherit Class _OcorrenciaEventoREINF
 
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. An Index
-	''' at or past RowCount leaves the cursor after the last row (EOF); zero or a negative Index
-	''' gives the first row. With RowCount 3, Item(2) steps twice and lands on the third row, while
-	''' Item(5) steps three times and lands on EOF.
+	''' at or past RowCount leaves the cursor on the last row; zero or a negative Index gives the
+	''' first row. With RowCount 3, Item(2) steps twice and lands on the third row, while Item(5)
+	''' steps twice and lands on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		Dim idx As Integer
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind()
-			For idx = 0 To (MyBase.RowCount - 1)
+			For idx = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 		Else

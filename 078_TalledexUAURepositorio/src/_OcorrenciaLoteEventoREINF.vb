@@ -605,13 +605,13 @@ Public MustInherit Class _OcorrenciaLoteEventoREINF
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so its cost grows with Index.
     ''' Index 0 or any negative value stays where Rewind leaves it. Index 3 calls MoveNext three
-    ''' times. Any Index at or above RowCount calls it RowCount times, e.g. 5 rows and Index 9
-    ''' give the same five moves as Index 5.
+    ''' times. Any Index at or above RowCount calls it RowCount - 1 times, e.g. 5 rows and Index
+    ''' 9 give the same four moves as Index 5.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

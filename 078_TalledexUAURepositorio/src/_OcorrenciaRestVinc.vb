@@ -956,12 +956,12 @@ Public MustInherit Class _OcorrenciaRestVinc
 	Public Overloads Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An Index at or past RowCount leaves the cursor after the last row. For example, RowCount
-		' 3 and Index 5 gives three MoveNext calls from the start, ending at EOF. An empty
+		' An Index at or past RowCount leaves the cursor on the last row. For example, RowCount 3
+		' and Index 5 gives two MoveNext calls from the start, ending on the last row. An empty
 		' recordset with Index 0 also takes this branch, and its loop does not run.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 			Exit Sub

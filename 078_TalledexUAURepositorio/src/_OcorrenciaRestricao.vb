@@ -763,11 +763,11 @@ Public MustInherit Class _OcorrenciaRestricao
     ''' </summary>
     ''' <param name="Index">Posição</param>
     Public Sub Item(Index As Integer)
-        ' When Index is at or past the row count, the cursor moves RowCount times from the
-        ' first row and ends after the last one. With 4 rows, Item(10) makes 4 moves.
+        ' When Index is at or past the row count, the cursor moves RowCount - 1 times from
+        ' the first row and ends on the last row. With 4 rows, Item(10) makes 3 moves.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To (Me.RowCount - 1)
+            For i As Integer = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next
 

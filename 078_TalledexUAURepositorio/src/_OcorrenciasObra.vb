@@ -257,13 +257,13 @@ End Function
 #Region "Propriedades Join"
     ''' <summary>
     ''' Positions the cursor by index. Index 0 or below lands on the first row. An index of
-    ''' RowCount or more moves RowCount times from the start and so ends past the last row
-    ''' (EOF). Otherwise it moves Index times, so Index 2 lands on the third row.
+    ''' RowCount or more moves RowCount - 1 times from the start and so ends on the last
+    ''' row. Otherwise it moves Index times, so Index 2 lands on the third row.
     ''' </summary>
     Public Sub Item(Index As Int32)
         If (Index >= MyBase.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -532,12 +532,12 @@ Inherits SqlClientEntity
     ''' <summary>
     ''' The cursor position is zero-based and is counted from the first row. With 10 rows, Index 3
     ''' lands on the fourth row. Index 0 or any negative value lands on the first row. Index 10 or
-    ''' more moves forward RowCount times from the first row.
+    ''' more moves forward RowCount - 1 times from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
 

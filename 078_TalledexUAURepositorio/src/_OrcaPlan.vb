@@ -684,14 +684,14 @@ Public MustInherit Class _OrcaPlan
 		''' <summary>
 		''' Moves to a zero-based row by rewinding and stepping forward. Index 2 means Rewind then
 		''' two MoveNext calls, which lands on the third row. Zero or a negative index stops at the
-		''' first row. An index of RowCount or more makes RowCount moves, one step past the last row
-		''' (RowCount 3, Index 5 means three moves). Each call costs up to RowCount steps.
+		''' first row. An index of RowCount or more makes RowCount - 1 moves, to the last row
+		''' (RowCount 3, Index 5 means two moves). Each call costs up to RowCount steps.
 		''' </summary>
 		Public Sub Item(Index as integer)
 			Dim i as integer
 			if Index >= Me.RowCount then
 				Me.Rewind
-				For i = 0 To Me.RowCount-1 Step 1
+				For i = 0 To Me.RowCount-2 Step 1
 					Me.MoveNext
 				Next
 			elseif Index <= 0 then

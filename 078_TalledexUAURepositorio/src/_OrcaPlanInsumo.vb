@@ -1401,16 +1401,16 @@ Public MustInherit Class _OrcaPlanInsumo
     ''' <summary>
     ''' Positions the recordset by walking from the first row, so the cost is linear in Index.
     ''' Out-of-range values are clamped rather than rejected. With RowCount = 3, Item(2) rewinds and
-    ''' calls MoveNext twice to land on the third row. Item(5) calls MoveNext three times, leaving
-    ''' the cursor past the last row. Item(-1) stays on the first row.
+    ''' calls MoveNext twice to land on the third row. Item(5) calls MoveNext twice, leaving the
+    ''' cursor on the last row. Item(-1) stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index equal to or beyond RowCount moves past the last row, the same end position a
+        ' An index equal to or beyond RowCount moves to the last row, the same end position a
         ' full walk would reach.
         If Index >= MyBase.RowCount Then
             Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MoveNext()
             Next
             Return

@@ -462,13 +462,13 @@ Public MustInherit Class _OrcaPlanInsumoVincMes
 
     ''' <summary>
     ''' Moves by repeated MoveNext from the first row, so the cost grows with Index. An Index at
-    ''' or past RowCount walks past the last row, and a zero or negative Index stays on the
-    ''' first row.
+    ''' or past RowCount walks to the last row, and a zero or negative Index stays on the first
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1 Step 1
+            For i As Integer = 0 To MyBase.RowCount - 2 Step 1
                 MyBase.MoveNext()
             Next
         Else

@@ -832,15 +832,15 @@ Public MustInherit Class _OrcaPlanTotal
 
 	''' <summary>
 	''' Index is clamped rather than rejected. At 0 or below the cursor stays on the first row. At
-	''' RowCount or above it moves RowCount times, one step past the last row. For example, with 3
-	''' rows Index 2 moves twice to reach the third row, and Index 5 moves three times.
+	''' RowCount or above it moves RowCount - 1 times, to the last row. For example, with 3 rows
+	''' Index 2 moves twice to reach the third row, and Index 5 moves twice.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

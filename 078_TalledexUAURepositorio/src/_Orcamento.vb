@@ -1094,12 +1094,12 @@ Public MustInherit Class _Orcamento
 	Public Overloads Sub Item(ByVal Index As Integer)
 
 		Dim i As Integer
-		' An Index at or beyond RowCount walks RowCount steps, which leaves the cursor past
-		' the last row rather than on it. With RowCount 0, every Index of 0 or more takes this
-		' branch and only rewinds.
+		' An Index at or beyond RowCount walks RowCount - 1 steps, which leaves the cursor on
+		' the last row. With RowCount 0, every Index of 0 or more takes this branch and only
+		' rewinds.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

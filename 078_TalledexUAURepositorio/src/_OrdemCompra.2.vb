@@ -599,12 +599,12 @@ Partial Public MustInherit Class _OrdemCompra
     ''' the third row. Zero or a negative Index leaves the cursor on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount steps RowCount times, which leaves the cursor after the
-        ' last row instead of raising an error. For example, with RowCount 3 and Index 5,
-        ' MoveNext is called 3 times.
+        ' An Index at or past RowCount steps RowCount - 1 times, which leaves the cursor on
+        ' the last row instead of raising an error. For example, with RowCount 3 and Index 5,
+        ' MoveNext is called 2 times.
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

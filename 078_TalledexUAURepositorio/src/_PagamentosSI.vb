@@ -1451,11 +1451,11 @@ Public MustInherit Class _PagamentosSI
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An index at or past RowCount moves past the last row and leaves the cursor at EOF. For
-		' example, with RowCount 5, Item(7) rewinds and calls MoveNext 5 times.
+		' An index at or past RowCount moves to the last row. For example, with RowCount 5,
+		' Item(7) rewinds and calls MoveNext 4 times.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

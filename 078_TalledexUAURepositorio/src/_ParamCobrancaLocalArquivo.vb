@@ -343,11 +343,11 @@ Public MustInherit Class _ParamCobrancaLocalArquivo
     Public Overloads Sub Item(ByVal Index As Integer)
 
         ' This positions the cursor by rewinding and stepping forward, so the cost grows with
-        ' Index. An Index at or past RowCount steps RowCount times and leaves the cursor past the
-        ' last row. For example, RowCount 3 and Index 7 gives three MoveNext calls.
+        ' Index. An Index at or past RowCount steps RowCount - 1 times and leaves the cursor on
+        ' the last row. For example, RowCount 3 and Index 7 gives two MoveNext calls.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For I As Integer = 0 To MyBase.RowCount - 1
+            For I As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

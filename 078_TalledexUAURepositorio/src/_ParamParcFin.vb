@@ -288,13 +288,13 @@ Public MustInherit Class _ParamParcFin
 	''' <summary>
 	''' Positions the cursor by index from the first row: 0 or less stays on the first row, and
 	''' Index 2 makes two MoveNext calls and lands on the third row. An index at or past
-	''' RowCount moves RowCount times, which leaves the cursor past the last row.
+	''' RowCount moves RowCount - 1 times, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -285,12 +285,12 @@ Public MustInherit Class _ParamStatusCobExcluida
 	''' </summary>
 	''' <param name="Index">Index da colection. Começa em 1</param>
 	Public Sub Item(ByVal Index As Integer)
-		' Any Index at or past RowCount steps RowCount times from the rewound position,
-		' leaving the cursor past the last row. With 5 rows, Item(5) and Item(9) both do five
+		' Any Index at or past RowCount steps RowCount - 1 times from the rewound position,
+		' leaving the cursor on the last row. With 5 rows, Item(5) and Item(9) both do four
 		' MoveNext calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

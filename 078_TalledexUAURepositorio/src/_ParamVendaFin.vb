@@ -1950,14 +1950,14 @@ Public MustInherit Class _ParamVendaFin
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index by rewinding and stepping forward, so the
 	''' cost grows with Index. An Index of 0 or below lands on the first row. An Index equal to or
-	''' above RowCount steps RowCount times and ends past the last row. With RowCount 5: Index 2
-	''' steps twice to the third row, Index -3 stays on the first row, and Index 9 steps five times
-	''' and leaves the cursor at the end.
+	''' above RowCount steps RowCount - 1 times and ends on the last row. With RowCount 5: Index 2
+	''' steps twice to the third row, Index -3 stays on the first row, and Index 9 steps four times
+	''' and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(Index AS Integer)
 		if Index >= Me.RowCount then
 			me.Rewind()
-			for i As Integer = 0 to Me.RowCount - 1
+			for i As Integer = 0 to Me.RowCount - 2
 				Me.MoveNext
 			Next
 		Else

@@ -890,11 +890,11 @@ Public MustInherit Class _ParametroCobCertificado
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         
-        ' An index at or past RowCount leaves the cursor one step after the last row, because it
-        ' moves forward RowCount times from the first.
+        ' An index at or past RowCount leaves the cursor on the last row, because it moves
+        ' forward RowCount - 1 times from the first.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             

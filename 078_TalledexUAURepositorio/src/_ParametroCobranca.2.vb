@@ -553,7 +553,7 @@ Partial Public MustInherit Class _ParametroCobranca
 	''' <summary>
 	''' Positions the cursor on a zero-based row by rewinding and stepping forward. Index 2 rewinds
 	''' and calls MoveNext twice. An Index of zero or less stays on the first row. An Index at or
-	''' past RowCount steps forward RowCount times.
+	''' past RowCount steps forward RowCount - 1 times.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
@@ -561,7 +561,7 @@ Partial Public MustInherit Class _ParametroCobranca
 		' through Item(i) repeats the stepping for each row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -325,13 +325,13 @@ End Function
 
 	Public Sub Item(Index As Int32)
 		Dim i As Int32
-		' An index at or past RowCount moves RowCount times from the start, which leaves the
-		' cursor after the last row. Zero or a negative index stays on the first row. Any
+		' An index at or past RowCount moves RowCount - 1 times from the start, which leaves
+		' the cursor on the last row. Zero or a negative index stays on the first row. Any
 		' other index moves Index times from the start.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount-1
+			For i = 0 To Me.RowCount-2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

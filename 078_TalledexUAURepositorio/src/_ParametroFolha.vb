@@ -1746,9 +1746,8 @@ Public MustInherit Class _ParametroFolha
         If Index >= MyBase.RowCount Then
             'If beyond last row just seek to the end
             MyBase.Rewind()
-            ' RowCount moves from the first row end past the last row, at EOF, not on the last row
-            ' itself.
-            For i As Integer = 0 To MyBase.RowCount - 1
+            ' RowCount - 1 moves from the first row end on the last row itself.
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

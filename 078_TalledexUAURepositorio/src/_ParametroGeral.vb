@@ -1020,7 +1020,7 @@ Public MustInherit Class _ParametroGeral
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. For Index 3
 	''' it calls MoveNext three times and lands on the fourth row. An Index at or past RowCount
-	''' steps over every row and leaves the cursor past the last one. Zero or a negative Index stays
+	''' steps over every row and leaves the cursor on the last row. Zero or a negative Index stays
 	''' on the first row.
 	''' </summary>
 	Public Sub [Item](  Index as Integer)
@@ -1031,7 +1031,7 @@ Public MustInherit Class _ParametroGeral
 
 		  	Dim j As Integer
 
-		  	For j = 0 To Me.RowCount-1			
+		  	For j = 0 To Me.RowCount-2			
 		 		Me.MoveNext()
 		  	Next 	          
 			

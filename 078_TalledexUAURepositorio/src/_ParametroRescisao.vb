@@ -2334,13 +2334,13 @@ Public MustInherit Class _ParametroRescisao
 
         Dim i As Integer
 
-        ' An index past the end steps over every row and leaves the cursor after the last one
+        ' An index past the end steps over every row and leaves the cursor on the last row
         ' instead of raising an error. An empty set takes this branch for Index 0.
         If Index >= MyBase.RowCount Then
-            ' Starting from the first row, MoveNext is called RowCount times, which walks past the
-            ' last row.
+            ' Starting from the first row, MoveNext is called RowCount - 1 times, which walks to
+            ' the last row.
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

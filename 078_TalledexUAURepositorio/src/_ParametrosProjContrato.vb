@@ -801,12 +801,12 @@ Public MustInherit Class _ParametrosProjContrato
 	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or past RowCount steps exactly RowCount times. Example: with RowCount 3 and
-		' Index 5, it moves 3 times, past the last row.
+		' An Index at or past RowCount steps exactly RowCount - 1 times. Example: with RowCount 3
+		' and Index 5, it moves 2 times, to the last row.
 		If ( Index >= Me.RowCount ) Then
 			Me.Rewind()
 			Dim i as Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 			Exit Sub

@@ -615,12 +615,12 @@ Public MustInherit Class _ParcCotConf
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' Any Index at or past RowCount makes RowCount moves from the first row, one step beyond
-        ' Index = RowCount - 1. With 3 rows, Index 2 makes 2 moves and Index 9 makes 3. A negative
+        ' Any Index at or past RowCount makes RowCount - 1 moves from the first row, the same as
+        ' Index = RowCount - 1. With 3 rows, Index 2 makes 2 moves and Index 9 makes 2. A negative
         ' Index is treated as 0. Every call starts from Rewind, so the cost grows with Index.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

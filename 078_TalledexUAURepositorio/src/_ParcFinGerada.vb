@@ -593,14 +593,14 @@ Public MustInherit Class _ParcFinGerada
 
 	''' <summary>
 	''' Positions the cursor by walking from the first row, so the cost grows with Index. Index 0 or
-	''' below lands on the first row. An Index of RowCount or more takes RowCount steps, one past
-	''' the last row. For example, Index 3 with 10 rows is a Rewind and then 3 moves, ending on the
+	''' below lands on the first row. An Index of RowCount or more takes RowCount - 1 steps, to the
+	''' last row. For example, Index 3 with 10 rows is a Rewind and then 3 moves, ending on the
 	''' fourth row.
 	''' </summary>
 	Public Sub [Item](Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For x As Integer = 0 To MyBase.RowCount - 1
+			For x As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

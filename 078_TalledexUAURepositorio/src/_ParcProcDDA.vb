@@ -682,14 +682,14 @@ Public MustInherit Class _ParcProcDDA
 	
 		''' <summary>
 		''' Index is zero-based and reached by stepping from the first row, so the cost grows with
-		''' Index. Index &lt;= 0 goes to the first row. Index &gt;= RowCount steps RowCount times,
-		''' past the last row. With RowCount 3, Index 2 takes two MoveNext calls and lands on the
-		''' third row, and Index 5 takes three.
+		''' Index. Index &lt;= 0 goes to the first row. Index &gt;= RowCount steps RowCount - 1
+		''' times, to the last row. With RowCount 3, Index 2 takes two MoveNext calls and lands on
+		''' the third row, and Index 5 takes two.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i As Integer = 0 To Me.RowCount -1
+				For i As Integer = 0 To Me.RowCount -2
 					Me.MoveNext()
 				Next
 			Else

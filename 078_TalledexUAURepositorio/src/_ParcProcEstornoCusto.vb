@@ -643,8 +643,8 @@ Public MustInherit Class _ParcProcEstornoCusto
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 		
-		' An Index at or past RowCount does not raise an error. It steps RowCount times from the
-		' start, which leaves the cursor after the last row. On an empty set RowCount is 0, so
+		' An Index at or past RowCount does not raise an error. It steps RowCount - 1 times from
+		' the start, which leaves the cursor on the last row. On an empty set RowCount is 0, so
 		' every Index, including 0, takes this branch, and the loop does nothing after the rewind.
 		If Index >= Me.RowCount Then
 			
@@ -652,7 +652,7 @@ Public MustInherit Class _ParcProcEstornoCusto
 			
 			Me.Rewind()
 			
-			For i = 0 To Me.RowCount -1
+			For i = 0 To Me.RowCount -2
 					Me.MoveNext()
 			Next
 							

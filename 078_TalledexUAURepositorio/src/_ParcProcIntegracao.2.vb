@@ -558,11 +558,11 @@ Partial Public MustInherit Class _ParcProcIntegracao
 	''' example, Index 2 rewinds and calls MoveNext twice, which lands on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or past RowCount moves RowCount times, which leaves the cursor past the last
-		' row.
+		' An Index at or past RowCount moves RowCount - 1 times, which leaves the cursor on the
+		' last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -1773,12 +1773,11 @@ Public MustInherit Class _ParcProcMedicao
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount moves past the last row and leaves the cursor at EOF. With
-        ' RowCount 3, Item(5) rewinds and moves three times. Every call rewinds first, so the cost
-        ' grows with the index.
+        ' An Index at or past RowCount moves to the last row. With RowCount 3, Item(5) rewinds and
+        ' moves twice. Every call rewinds first, so the cost grows with the index.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount- 1
+            For i = 0 To Me.RowCount- 2
                 Me.MoveNext()
             Next
         Else

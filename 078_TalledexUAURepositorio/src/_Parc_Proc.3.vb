@@ -562,13 +562,12 @@ Partial Public MustInherit Class _Parc_Proc
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An Index at or past RowCount calls MoveNext RowCount times, which is one more move
-        ' than reaching the last row needs. With RowCount 3 and Index 7 there are three calls.
-        ' On an empty set, Index 0 takes this branch and only rewinds, because the loop runs 0
-        ' to -1.
+        ' An Index at or past RowCount calls MoveNext RowCount - 1 times. With RowCount 3 and
+        ' Index 7 there are two calls. On an empty set, Index 0 takes this branch and only
+        ' rewinds, because the loop runs 0 to -2.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

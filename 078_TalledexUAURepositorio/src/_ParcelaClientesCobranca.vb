@@ -436,7 +436,7 @@ Public MustInherit Class _ParcelaClientesCobranca
 
 	''' <summary>
 	''' Positions the cursor by index. Index 0 or any negative index goes to the first row. An
-	''' index of RowCount or more moves RowCount steps and ends past the last row. Example:
+	''' index of RowCount or more moves RowCount - 1 steps and ends on the last row. Example:
 	''' Index 2 rewinds and then moves twice, landing on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
@@ -445,9 +445,8 @@ Public MustInherit Class _ParcelaClientesCobranca
 
 			Me.Rewind()
 
-			' Moving RowCount times from the first row leaves the cursor past the end, not on
-			' the last row.
-			For i As Integer = 0 To Me.RowCount - 1
+			' Moving RowCount - 1 times from the first row leaves the cursor on the last row.
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

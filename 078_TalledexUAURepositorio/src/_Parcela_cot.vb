@@ -443,8 +443,8 @@ Public MustInherit Class _Parcela_cot
     ''' <summary>
     ''' Moves the cursor to a zero-based row index by rewinding and stepping forward. Index 3 with
     ''' RowCount 5 gives three MoveNext calls and lands on the fourth row. An Index of zero or less
-    ''' stays on the first row. An Index at or past RowCount makes RowCount steps: with RowCount 5
-    ''' and Index 7 that is five steps, past the last row. With RowCount 0 the first branch runs and
+    ''' stays on the first row. An Index at or past RowCount makes RowCount - 1 steps: with RowCount
+    ''' 5 and Index 7 that is four steps, to the last row. With RowCount 0 the first branch runs and
     ''' the loop does nothing.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -453,7 +453,7 @@ Public MustInherit Class _Parcela_cot
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -638,15 +638,15 @@ Public MustInherit Class _Parcelas
 
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. An Index
-	''' of RowCount or more leaves the cursor past the last row, at EOF. Zero or a negative Index
-	''' selects the first row. With RowCount 5, Index 3 makes three MoveNext calls and lands on the
-	''' fourth row. Index 9 makes five calls and ends past the end.
+	''' of RowCount or more leaves the cursor on the last row. Zero or a negative Index selects the
+	''' first row. With RowCount 5, Index 3 makes three MoveNext calls and lands on the fourth row.
+	''' Index 9 makes four calls and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -907,13 +907,13 @@ Public MustInherit Class _ParcelasCampanhaDevolvidas
     ''' <summary>
     ''' Positions the cursor by zero-based index. An index of 0 or below rewinds to the first
     ''' row. With RowCount 5 and Index 3, it rewinds and moves three times, landing on the
-    ''' fourth row. An index at or above RowCount moves RowCount times from the first row, which
-    ''' leaves the cursor past the last row.
+    ''' fourth row. An index at or above RowCount moves RowCount - 1 times from the first row,
+    ''' which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

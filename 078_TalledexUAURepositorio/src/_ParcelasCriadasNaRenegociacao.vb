@@ -1443,10 +1443,10 @@ Public MustInherit Class _ParcelasCriadasNaRenegociacao
         Dim i As Integer
         ' Seta a posição no record set para o iniciao
 		If Index >= MyBase.RowCount Then
-            ' An Index at or beyond RowCount moves past the last row, leaving the cursor at EOF.
-            ' For example, with 5 rows and Index 7 there are 5 MoveNext calls from the start.
+            ' An Index at or beyond RowCount moves to the last row. For example, with 5 rows and
+            ' Index 7 there are 4 MoveNext calls from the start.
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -1462,11 +1462,11 @@ Public MustInherit Class _ParcelasRelacionadas
 
         Dim i As Integer
 
-        ' An index at or past RowCount steps RowCount times from the first row, leaving the
-        ' cursor past the last row rather than raising an error.
+        ' An index at or past RowCount steps RowCount - 1 times from the first row, leaving
+        ' the cursor on the last row rather than raising an error.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

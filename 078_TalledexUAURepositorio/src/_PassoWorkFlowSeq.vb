@@ -767,12 +767,12 @@ Public MustInherit Class _PassoWorkFlowSeq
         Dim i As Integer
 
         ' Positions the cursor by zero-based index by rewinding and then stepping forward. An
-        ' index at or beyond RowCount steps RowCount times, which ends one past the last row.
+        ' index at or beyond RowCount steps RowCount - 1 times, which ends on the last row.
         ' Zero or a negative index stays on the first row. With 5 rows, Index 2 calls MoveNext
-        ' twice and lands on the third row. Index 9 calls it five times.
+        ' twice and lands on the third row. Index 9 calls it four times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

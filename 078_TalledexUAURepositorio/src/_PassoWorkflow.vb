@@ -1549,13 +1549,13 @@ Public MustInherit Class _PassoWorkflow
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 0 or a
     ''' negative value lands on the first row. Index 2 rewinds and moves twice, reaching the third
-    ''' row. An Index at or beyond RowCount steps RowCount times, which leaves the cursor past the
+    ''' row. An Index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor on the
     ''' last row. Every call restarts from the first row, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1269,12 +1269,12 @@ Public MustInherit Class _PassoWorkflowPend
     ''' Index 2 rewinds and calls MoveNext twice, landing on the third row.
     ''' </summary>
     Public Sub Item(Index As Integer)
-        ' An Index at or past RowCount steps RowCount times from the first row instead of
-        ' raising an error, which leaves the cursor one past the last row. With RowCount 5 and
-        ' Index 9, that is five MoveNext calls.
+        ' An Index at or past RowCount steps RowCount - 1 times from the first row instead of
+        ' raising an error, which leaves the cursor on the last row. With RowCount 5 and Index
+        ' 9, that is four MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

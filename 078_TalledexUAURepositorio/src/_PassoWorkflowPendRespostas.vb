@@ -332,12 +332,12 @@ Public MustInherit Class _PassoWorkflowPendRespostas
     ''' <summary>
     ''' Index is zero-based and clamped. For example, with five rows, Index 2 rewinds and moves
     ''' twice, landing on the third row. Index 0 or a negative value stays on the first row. Index 5
-    ''' or more moves five times from the first row, one past the last.
+    ''' or more moves four times from the first row, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

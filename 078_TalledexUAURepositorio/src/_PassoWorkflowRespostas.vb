@@ -438,12 +438,12 @@ Public MustInherit Class _PassoWorkflowRespostas
     Public Sub Item(ByVal Index As Integer)
         Dim _I As Integer
         ' An index at or past RowCount calls MoveNext once per loaded row after Rewind, so the
-        ' cursor moves as many times as there are rows. Zero and negative indexes both just
+        ' cursor moves one time fewer than there are rows. Zero and negative indexes both just
         ' rewind. Otherwise the index is zero-based: Item(3) rewinds and moves three times,
         ' landing on the fourth row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For _I = 0 To Me.RowCount - 1
+            For _I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -191,13 +191,13 @@ Public MustInherit Class _PassoWorkflowSeqPend
 	''' zero-based: 2 rewinds and moves twice, landing on the third row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer) 
-		' An Index at or beyond RowCount moves RowCount times from the first row, leaving the
-		' cursor past the last row.
+		' An Index at or beyond RowCount moves RowCount - 1 times from the first row, leaving
+		' the cursor on the last row.
 		If (Index >= Me.RowCount) Then
 
 			Me.Rewind()
 			
-			For i As Integer = 0 To Me.RowCount - 1 
+			For i As Integer = 0 To Me.RowCount - 2 
 				Me.MoveNext()
 			Next
 

@@ -704,13 +704,13 @@ End Function
 
    ''' <summary>
    ''' Positions the cursor by index: Rewind, then one MoveNext per step. An index at or past
-   ''' RowCount takes RowCount steps, and a negative index behaves like 0. Example: with 3 rows,
-   ''' Item(1) steps once and Item(5) steps three times.
+   ''' RowCount takes RowCount - 1 steps, and a negative index behaves like 0. Example: with 3
+   ''' rows, Item(1) steps once and Item(5) steps twice.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer)
        If (Index >= Me.RowCount) Then
            Me.Rewind()
-           For i As Integer = 0 To Me.RowCount - 1
+           For i As Integer = 0 To Me.RowCount - 2
                Me.MoveNext()
            Next
        Else

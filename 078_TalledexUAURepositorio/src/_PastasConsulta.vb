@@ -1135,13 +1135,13 @@ Public MustInherit Class _PastasConsulta
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward, e.g.
     ''' Index 2 means two MoveNext calls. Index &lt;= 0 lands on the first row. Index &gt;=
-    ''' RowCount steps past the last row, leaving the cursor at EOF.
+    ''' RowCount steps to the last row.
     ''' </summary>
     Public Sub Item(Index As Int32)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -623,12 +623,12 @@ ByVal IntExt_pcg As Byte) As Boolean
 
     ''' Para uso futuro
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount leaves the cursor after the last row, at EOF. Zero or a
-        ' negative index goes to the first row. Otherwise the cursor rewinds and steps Index
-        ' times, so Index 2 ends on the third row. The cost grows with the index.
+        ' An index at or past RowCount leaves the cursor on the last row. Zero or a negative
+        ' index goes to the first row. Otherwise the cursor rewinds and steps Index times, so
+        ' Index 2 ends on the third row. The cost grows with the index.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -15,13 +15,13 @@ Partial Public MustInherit Class _Patrimonio
   ''' <summary>
   ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. For
   ''' example, Index 3 does Rewind plus three MoveNext calls and lands on the fourth row. Any
-  ''' Index of RowCount or more steps past the last row, so the cursor ends at EOF rather than
-  ''' raising an error. Zero and negative values both stay on the first row.
+  ''' Index of RowCount or more steps to the last row rather than raising an error. Zero and
+  ''' negative values both stay on the first row.
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For i As Integer = 0 To Me.RowCount - 1
+      For i As Integer = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next i
     ElseIf Index <= 0 Then

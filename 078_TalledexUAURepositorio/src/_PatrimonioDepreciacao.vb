@@ -2054,9 +2054,9 @@ Private _joins As JoinsProxy = Nothing
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so
     ''' each call costs up to Index moves. An index at or below zero selects the first row. An
-    ''' index at or past RowCount steps RowCount times and ends after the last row. With 3 rows,
-    ''' Item(1) rewinds and moves once to the second row. Item(7) moves three times and ends
-    ''' past the third row.
+    ''' index at or past RowCount steps RowCount - 1 times and ends on the last row. With 3
+    ''' rows, Item(1) rewinds and moves once to the second row. Item(7) moves twice and ends on
+    ''' the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -2067,7 +2067,7 @@ Private _joins As JoinsProxy = Nothing
 
             MyBase.Rewind()
 
-            For count = 0 To MyBase.RowCount - 1
+            For count = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

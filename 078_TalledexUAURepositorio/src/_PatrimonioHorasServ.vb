@@ -607,11 +607,11 @@ End Function
 ''' row.
 ''' </summary>
 Public Sub Item(ByVal [Index] as Integer)
-' An index at or past RowCount steps through every row, which leaves the cursor past
-' the last one.
+' An index at or past RowCount steps through every row, which leaves the cursor on
+' the last row.
 If [Index] >= Me.RowCount then
 Me.Rewind()
-For i As Integer = 0 To Me.RowCount - 1
+For i As Integer = 0 To Me.RowCount - 2
 	Me.MoveNext()
 	
 Next

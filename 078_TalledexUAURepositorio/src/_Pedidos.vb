@@ -839,11 +839,11 @@ End Function
 Public Sub Item(ByVal Index As Integer)
 	Dim i As Integer
 	Dim Count As Integer
-	' An index at or past RowCount walks RowCount steps from the start and leaves the cursor
-	' past the last row. Example: with RowCount 3 and Index 5, MoveNext runs 3 times.
+	' An index at or past RowCount walks RowCount - 1 steps from the start and leaves the
+	' cursor on the last row. Example: with RowCount 3 and Index 5, MoveNext runs 2 times.
 	If Index >= MyBase.RowCount Then
 		MyBase.Rewind()
-		Count = MyBase.RowCount - 1
+		Count = MyBase.RowCount - 2
 		For i = 0 To Count
 			MyBase.MoveNext()
 		Next

@@ -3263,11 +3263,11 @@ Public MustInherit Class _PedidosRecebimento
     Public Sub Item(ByVal Index As Integer)
         ' Moves the cursor to the zero-based row Index, always starting from the first row.
         ' Index at or below 0 stays on the first row. Index at or above RowCount moves
-        ' RowCount times, past the last row. With 5 rows, Index 2 moves twice to the third
-        ' row, and Index 7 moves 5 times.
+        ' RowCount - 1 times, to the last row. With 5 rows, Index 2 moves twice to the
+        ' third row, and Index 7 moves 4 times.
         If Index >= RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -781,12 +781,12 @@ Public MustInherit Class _PendenTemp
 	Public Sub Item(Index As Integer)
 		Dim i As Integer = 0
 
-		' Index is clamped. Values at or above RowCount move past the last row to EOF, and zero or
-		' negative values stay on the first row. For example, Index 2 rewinds and calls MoveNext
-		' twice, landing on the third row.
+		' Index is clamped. Values at or above RowCount move to the last row, and zero or negative
+		' values stay on the first row. For example, Index 2 rewinds and calls MoveNext twice,
+		' landing on the third row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

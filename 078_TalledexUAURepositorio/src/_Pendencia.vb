@@ -1671,11 +1671,11 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
     ''' steps forward, so the cost grows with Index no matter where the cursor stood before.
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
-        ' When Index is at or above RowCount, MoveNext is called RowCount times. For example,
-        ' Index 5 over 3 rows calls it three times.
+        ' When Index is at or above RowCount, MoveNext is called RowCount - 1 times. For
+        ' example, Index 5 over 3 rows calls it twice.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MoveNext()
             Next
         Else

@@ -593,12 +593,11 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
     Public Sub Item(ByVal Index As Integer)
         Dim I As Integer
 
-        ' An index at or past RowCount steps RowCount times, which ends past the last row
-        ' rather than on it. With RowCount 0 any non-negative index lands here, and the loop
-        ' does not run.
+        ' An index at or past RowCount steps RowCount - 1 times, which ends on the last row.
+        ' With RowCount 0 any non-negative index lands here, and the loop does not run.
         If (Index >= MyBase.RowCount) Then
             Rewind()
-            For I = 0 To (MyBase.RowCount - 1)
+            For I = 0 To (MyBase.RowCount - 2)
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1510,7 +1510,7 @@ Public MustInherit Class _PendenciaFinanceiraHCMPagamento
 		Me.Rewind()
 		Dim i As Integer
 	
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next    
 		Return

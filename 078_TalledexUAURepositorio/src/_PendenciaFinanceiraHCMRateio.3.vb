@@ -216,14 +216,14 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
   ''' <summary>
   ''' This positions the cursor by rewinding and stepping forward Index times, so the cost grows
   ''' with Index. An Index of zero or below lands on the first row. An Index at or above RowCount
-  ''' steps RowCount times, which leaves the cursor one past the last row. For example, with
-  ''' RowCount 3 and Index 5 it makes 3 moves.
+  ''' steps RowCount - 1 times, which leaves the cursor on the last row. For example, with
+  ''' RowCount 3 and Index 5 it makes 2 moves.
   ''' </summary>
   Public Sub Item(Index As Int32)
     Dim i As Int32
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For i = 0 To (Me.RowCount - 1)
+      For i = 0 To (Me.RowCount - 2)
         Me.MoveNext()
       Next
     Else

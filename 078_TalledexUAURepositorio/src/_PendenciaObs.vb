@@ -646,10 +646,10 @@ Public MustInherit Class _PendenciaObs
 		Dim i As Integer
 		
 		' For an Index at or past RowCount, one MoveNext per row after Rewind steps over every row
-		' and ends past the last one. For RowCount 3 and Index 5, MoveNext runs 3 times.
+		' and ends on the last row. For RowCount 3 and Index 5, MoveNext runs 2 times.
 		If Index >= Me.RowCount Then 
 			Me.Rewind
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next
 		ElseIf Index <= 0 Then

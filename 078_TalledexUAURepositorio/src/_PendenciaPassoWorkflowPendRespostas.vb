@@ -534,14 +534,14 @@ Public MustInherit Class _PendenciaPassoWorkflowPendRespostas
 	
 	''' <summary>
 	''' Positions the cursor by stepping forward from the first row. An Index of 0 or less goes to
-	''' the first row, and an Index at or past RowCount ends past the last row. Index 2 means Rewind
+	''' the first row, and an Index at or past RowCount ends on the last row. Index 2 means Rewind
 	''' then two MoveNext calls, landing on the third row. Cost grows with Index.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To (Me.RowCount - 1)
+			For i As Integer = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 	

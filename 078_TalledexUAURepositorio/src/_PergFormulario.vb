@@ -802,11 +802,11 @@ Public MustInherit Class _PergFormulario
     ''' lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount steps RowCount times from the start, leaving the row
-        ' set past its last row. With 3 rows, Item(5) calls MoveNext 3 times.
+        ' An Index at or beyond RowCount steps RowCount - 1 times from the start, leaving the
+        ' row set on its last row. With 3 rows, Item(5) calls MoveNext 2 times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For y As Integer = 0 To Me.RowCount - 1
+            For y As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

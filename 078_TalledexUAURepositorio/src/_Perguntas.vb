@@ -748,12 +748,12 @@ Public MustInherit Class _Perguntas
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 	
-		' Any Index at or past RowCount moves RowCount steps from the start, which leaves the
-		' cursor past the last row and not on it.
+		' Any Index at or past RowCount moves RowCount - 1 steps from the start, which leaves
+		' the cursor on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 	
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 	

@@ -807,13 +807,13 @@ Private _whereClause As WhereClause = Nothing
 #Region "Index Function's"
 	''' <summary>
 	''' Positions the cursor on a zero-based row. Index 3 rewinds and moves next three times,
-	''' landing on the fourth row. An index at or past RowCount moves past the last row, and an
+	''' landing on the fourth row. An index at or past RowCount moves to the last row, and an
 	''' index of zero or less stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i as Integer = 0 To MyBase.RowCount - 1
+			For i as Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

@@ -1050,11 +1050,12 @@ Public MustInherit Class _PermAcessoEstrutCons
         Dim i As Integer
         Dim i2 As Integer
         Dim fim As Integer
-        ' An Index at or above RowCount steps RowCount times, which moves past the last row. With
-        ' RowCount 0 and Index 0 this branch runs, fim is -1, and the loop body never executes.
+        ' An Index at or above RowCount steps RowCount - 1 times, which moves to the last row.
+        ' With RowCount 0 and Index 0 this branch runs, fim is -2, and the loop body never
+        ' executes.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            fim = Me.RowCount - 1
+            fim = Me.RowCount - 2
             For i2 = 0 To fim
                 Me.MoveNext()
             Next

@@ -1219,14 +1219,14 @@ Public MustInherit Class _PersoCap
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With
 	''' RowCount 5 and Index 2, it makes two MoveNext calls and lands on the third row. Any Index at
-	''' or above RowCount steps once per row, leaving the cursor past the last row. An Index of zero
-	''' or less stays on the first row.
+	''' or above RowCount steps once per row after the first, leaving the cursor on the last row. An
+	''' Index of zero or less stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 		
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For x as Integer = 0 to Me.RowCount - 1
+			For x as Integer = 0 to Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

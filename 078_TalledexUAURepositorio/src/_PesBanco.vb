@@ -973,15 +973,15 @@ Public MustInherit Class _PesBanco
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost
     ''' grows with Index. With three rows, Index 2 takes two MoveNext calls and lands on the
-    ''' third row. Index 0 or negative stays on the first row. Index 5 takes three MoveNext
-    ''' calls and ends past the last row.
+    ''' third row. Index 0 or negative stays on the first row. Index 5 takes two MoveNext
+    ''' calls and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Exit Sub

@@ -963,12 +963,12 @@ Public MustInherit Class _PesBem
 	''' takes three MoveNext calls and lands on the fourth row.
 	''' </summary>
 	Public Overloads Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount steps RowCount times from the first row. With 5 rows,
-		' Item(9) moves five times and ends past the last row, not on it.
+		' An index at or past RowCount steps RowCount - 1 times from the first row. With 5
+		' rows, Item(9) moves four times and ends on the last row.
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

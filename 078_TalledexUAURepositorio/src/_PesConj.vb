@@ -2895,12 +2895,12 @@ Public MustInherit Class _PesConj
 	''' Positions the cursor by zero-based index by rewinding and stepping forward, so each call
 	''' costs up to RowCount moves. An Index of 0 or less gives the first row. With RowCount 5,
 	''' Index 2 rewinds and moves twice, landing on the third row. An Index at or past RowCount
-	''' steps RowCount times from the first row, which leaves the cursor after the last row.
+	''' steps RowCount - 1 times from the first row, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -573,11 +573,11 @@ Public MustInherit Class _PesEndereco
 	End Function
 
 	Public Sub Item(ByVal Index As Int32)
-		' An index at or past RowCount moves the cursor RowCount times from the start, which
-		' leaves it past the last row.
+		' An index at or past RowCount moves the cursor RowCount - 1 times from the start,
+		' which leaves it on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Int32 = 0 To Me.RowCount - 1
+			For i As Int32 = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -476,9 +476,9 @@ Partial Public MustInherit Class _PesFis
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
-    ''' Index of 0 or below lands on the first row. An Index of RowCount or more steps RowCount
-    ''' times, which ends past the last row. For example, with 5 rows, Index 2 takes two
-    ''' MoveNext calls and lands on the third row, while Index 9 takes five calls.
+    ''' Index of 0 or below lands on the first row. An Index of RowCount or more steps
+    ''' RowCount - 1 times, which ends on the last row. For example, with 5 rows, Index 2 takes
+    ''' two MoveNext calls and lands on the third row, while Index 9 takes four calls.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -486,7 +486,7 @@ Partial Public MustInherit Class _PesFis
         ' 0) with Index 0 takes the RowCount path, which makes no MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -996,7 +996,7 @@ Public MustInherit Class _PesFisDeficiencia
 '	Caso passar o Index com valor maior que a quantidade de registro é selecionado o último		
 	If Index >= Me.RowCount Then 
 		MyBase.Rewind()
-		For i As Integer = 0 To Me.RowCount - 1
+		For i As Integer = 0 To Me.RowCount - 2
 			MoveNext() 
 		Next
 	Else

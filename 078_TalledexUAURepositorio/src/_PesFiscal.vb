@@ -1224,14 +1224,14 @@ Public MustInherit Class _PesFiscal
 
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. Index
-	''' 0 or below gives the first row. Index at or above RowCount steps RowCount times, to one past
-	''' the last row. Example: with RowCount 5, Index 2 makes two MoveNext calls and lands on the
-	''' third row, and Index 9 makes five.
+	''' 0 or below gives the first row. Index at or above RowCount steps RowCount - 1 times, to the
+	''' last row. Example: with RowCount 5, Index 2 makes two MoveNext calls and lands on the third
+	''' row, and Index 9 makes four.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

@@ -819,12 +819,12 @@ Public MustInherit Class _PesHash
 	''' <summary>
 	''' Positions the cursor by zero-based index. An index of zero or less goes to the first row,
 	''' and index 2 moves twice from the first row to reach the third. An index at or beyond
-	''' RowCount moves RowCount times and leaves the cursor past the last row.
+	''' RowCount moves RowCount - 1 times and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1179,7 +1179,7 @@ Public MustInherit Class _PesJur
             'If index is greater than rowcount, move to the last index
             If Index >= Me.RowCount Then
                 Me.Rewind()
-                For i = 0 To (Me.RowCount - 1)
+                For i = 0 To (Me.RowCount - 2)
                     Me.MoveNext()
                 Next
                 Exit Sub

@@ -386,14 +386,14 @@ Public MustInherit Class _PesLogAudit
     ''' <summary>
     ''' Positions the cursor by walking forward from the first row. For example, with RowCount 5,
     ''' Index 2 rewinds and moves twice, landing on the third row. Index 0 or any negative value
-    ''' stays on the first row. Index 5 or more moves forward RowCount times, one step past the last
-    ''' row. The cost grows linearly with Index.
+    ''' stays on the first row. Index 5 or more moves forward RowCount - 1 times, to the last row.
+    ''' The cost grows linearly with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

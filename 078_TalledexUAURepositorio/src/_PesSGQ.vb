@@ -531,17 +531,17 @@ Public MustInherit Class _PesSGQ
     End Function
 	
 	''' <summary>
-	''' Moves the cursor to the zero-based row Index. An Index at or beyond RowCount walks past the
-	''' last row, so the view ends at EOF. Zero or a negative Index lands on the first row. With
-	''' five rows, Item(3) rewinds and moves three times to reach the fourth row, while Item(5) and
-	''' Item(9) both end past the last row.
+	''' Moves the cursor to the zero-based row Index. An Index at or beyond RowCount walks to the
+	''' last row. Zero or a negative Index lands on the first row. With five rows, Item(3) rewinds
+	''' and moves three times to reach the fourth row, while Item(5) and Item(9) both end on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 	    Dim intPosition as Integer 
 	    If Index >= MyBase.RowCount() Then
             MyBase.Rewind() 
 	        
-            For intPosition = 0 To MyBase.RowCount() - 1
+            For intPosition = 0 To MyBase.RowCount() - 2
                 MyBase.MoveNext()
             Next
             

@@ -1074,15 +1074,15 @@ Public MustInherit Class _PesTel
     ''' <summary>
     ''' Positions the cursor by moving forward from the first row. For example, with RowCount 5,
     ''' Index 2 means Rewind plus two MoveNext calls, which lands on the third row. Index 0 or below
-    ''' stays on the first row. Index 5 or above makes five moves and leaves the cursor after the
-    ''' last row.
+    ''' stays on the first row. Index 5 or above makes four moves and leaves the cursor on the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         ' Rewind
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -339,12 +339,12 @@ Public MustInherit Class _PesVenda
 	''' <summary>
 	''' Rewind, then step forward Index times. For example, Index 2 gives two MoveNext calls and
 	''' lands on the third row. Zero or a negative index stays on the first row. An index of
-	''' RowCount or more steps RowCount times, which moves past the last row.
+	''' RowCount or more steps RowCount - 1 times, which moves to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -9,11 +9,11 @@ Partial Public Class _PessoaChavePix
 	
 	Public Shadows Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An Index at or past RowCount advances RowCount times after Rewind, so the cursor ends
-		' past the last row. For RowCount 5 and Index 9 that is five MoveNext calls.
+		' An Index at or past RowCount advances RowCount - 1 times after Rewind, so the cursor
+		' ends on the last row. For RowCount 5 and Index 9 that is four MoveNext calls.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

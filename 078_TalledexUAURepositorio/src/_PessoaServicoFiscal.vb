@@ -180,12 +180,12 @@ Public MustInherit Class _PessoaServicoFiscal
 
    Public Overloads Sub Item(ByVal Index As Integer)
 
-      ' An index at or past RowCount leaves the cursor after the last row. With 3 rows, that is
-      ' Rewind followed by 3 MoveNext calls. An index of 0 or below goes to the first row.
+      ' An index at or past RowCount leaves the cursor on the last row. With 3 rows, that is
+      ' Rewind followed by 2 MoveNext calls. An index of 0 or below goes to the first row.
       If Index >= MyBase.RowCount Then
          'No final
          MyBase.Rewind()
-         For i As Integer = 0 To MyBase.RowCount - 1
+         For i As Integer = 0 To MyBase.RowCount - 2
             MyBase.MoveNext()
          Next
       Else

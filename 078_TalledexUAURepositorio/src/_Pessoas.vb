@@ -3489,17 +3489,17 @@ Public MustInherit Class _Pessoas
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each
     ''' call costs up to RowCount moves. An Index of 0 or below gives the first row, and an
-    ''' Index at or past RowCount steps past the last row. With 5 rows, Index 2 makes two
-    ''' MoveNext calls and lands on the third row, while Index 7 makes five and leaves the
-    ''' cursor after the last row.
+    ''' Index at or past RowCount steps to the last row. With 5 rows, Index 2 makes two
+    ''' MoveNext calls and lands on the third row, while Index 7 makes four and leaves the
+    ''' cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' Every branch rewinds first, so the position reached does not depend on where the
         ' cursor was before.
         If Index >= (MyBase.RowCount) Then
             MyBase.Rewind()
-            ' RowCount moves from the first row leave the cursor past the end.
-            For i As Integer = 0 To ((MyBase.RowCount) - 1)
+            ' RowCount - 1 moves from the first row leave the cursor on the last row.
+            For i As Integer = 0 To ((MyBase.RowCount) - 2)
                 MyBase.MoveNext()
             Next i
         ElseIf Index <= 0 Then

@@ -1146,12 +1146,12 @@ Public MustInherit Class _PessoasDoc
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount leaves the cursor beyond the last row rather than
+		' An index at or past RowCount leaves the cursor on the last row rather than
 		' raising an error.
 		If Index >= Me.RowCount Then
 			Dim j As Integer
 			Me.Rewind()
-			For j = 0 To Me.RowCount - 1
+			For j = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next j
 			Return

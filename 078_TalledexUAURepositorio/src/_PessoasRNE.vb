@@ -2326,11 +2326,11 @@ Public MustInherit Class _PessoasRNE
     ''' steps twice, landing on the third row.
     ''' </summary>
     Public Sub Item(Index As Integer)
-        ' An index at or past RowCount steps through every row and leaves the cursor after the
-        ' last one.
+        ' An index at or past RowCount steps through every row and leaves the cursor on the
+        ' last row.
         If Index >= RowCount Then
             Me.Rewind()
-            For Contador As Integer = 0 to (Me.RowCount - 1)
+            For Contador As Integer = 0 to (Me.RowCount - 2)
                 Me.MoveNext()
             Next
         Else

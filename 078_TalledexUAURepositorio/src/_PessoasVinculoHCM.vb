@@ -540,14 +540,14 @@ Public MustInherit Class _PessoasVinculoHCM
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward; the index is zero-based. Index 2
     ''' gives two MoveNext calls, landing on the third row. Zero or a negative index stays on the
-    ''' first row. An index at or beyond RowCount steps RowCount times, which leaves the cursor past
-    ''' the last row.
+    ''' first row. An index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor
+    ''' on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Rewind()
 
-            For j As Integer = 0 To Me.RowCount - 1
+            For j As Integer = 0 To Me.RowCount - 2
                 MoveNext
             Next
             Exit Sub

@@ -663,13 +663,13 @@ Public MustInherit Class _PessoasVinculoHCMDep
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' Index is zero-based and clamped. An Index at or past RowCount leaves the cursor past the
-        ' last row. For example, with RowCount 3 and Index 5 this is a Rewind plus 3 MoveNext
+        ' Index is zero-based and clamped. An Index at or past RowCount leaves the cursor on the
+        ' last row. For example, with RowCount 3 and Index 5 this is a Rewind plus 2 MoveNext
         ' calls. An Index of 0 or less stays on the first row, and Index 2 moves twice, to the
         ' third row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -390,14 +390,14 @@ Public MustInherit Class _PixApiCob
     ''' <summary>
     ''' Positions the cursor by counting MoveNext calls from the first row, so the cost grows
     ''' with Index. Index is zero-based: 0 or below stays on the first row, and 2 moves twice to
-    ''' reach the third row. An Index at or past RowCount moves RowCount times and ends after
-    ''' the last row. With RowCount 3 and Index 5, that is three moves.
+    ''' reach the third row. An Index at or past RowCount moves RowCount - 1 times and ends on
+    ''' the last row. With RowCount 3 and Index 5, that is two moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2072,18 +2072,18 @@ Public MustInherit Class _PixParametroCob
 
 	''' <summary>
 	''' Moves the cursor to a zero-based row position. Index 0 or any negative value leaves it on
-	''' the first row. An Index of RowCount or more moves it past the last row. With 5 rows, Item(2)
+	''' the first row. An Index of RowCount or more moves it to the last row. With 5 rows, Item(2)
 	''' rewinds and calls MoveNext twice, landing on the third row, while Item(7) calls MoveNext
-	''' five times and ends past the end.
+	''' four times and ends on the last row.
 	''' </summary>
 	Sub Item(ByVal Index As Int32)
 		Dim i As Int32
 		' Indexes at or beyond RowCount step through every row rather than stopping on the last
-		' one, so the cursor ends beyond the final row.
+		' one, so the cursor ends on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

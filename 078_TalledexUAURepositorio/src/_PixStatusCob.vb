@@ -517,14 +517,14 @@ Public MustInherit Class _PixStatusCob
 		''' <summary>
 		''' Moves the cursor by rewinding and stepping forward. Index 2 gives two MoveNext calls
 		''' and lands on the third row. Zero or a negative index stays on the first row. An
-		''' index of RowCount or more steps RowCount times, which goes past the last row.
+		''' index of RowCount or more steps RowCount - 1 times, which goes to the last row.
 		''' </summary>
 		Public Sub Item(ByVal index As Integer)
 
 			If index >= Me.RowCount Then
 				Me.Rewind()
 
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 			ElseIf index <= 0 Then

@@ -548,11 +548,11 @@ Partial Public MustInherit Class _PixTransacaoCob
    ''' negative values stay on the first row.
    ''' </summary>
    Public Sub Item(ByVal Index As Integer)
-       ' When Index is at or past the end, MoveNext is called RowCount times. With RowCount 5 and
-       ' Index 9, that is five moves starting from the first row.
+       ' When Index is at or past the end, MoveNext is called RowCount - 1 times. With RowCount 5
+       ' and Index 9, that is four moves starting from the first row.
        If Index >= MyBase.RowCount Then
            Rewind()
-           For ndx As Integer = 0 To MyBase.RowCount - 1
+           For ndx As Integer = 0 To MyBase.RowCount - 2
                MoveNext()
            Next
        ElseIf Index <= 0 Then

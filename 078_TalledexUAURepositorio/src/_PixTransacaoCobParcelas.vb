@@ -565,13 +565,13 @@ Public MustInherit Class _PixTransacaoCobParcelas
 	''' <summary>
 	''' Index is counted from the position Rewind sets, with one MoveNext per step: Index 2 moves
 	''' twice. Zero or a negative value stays at the rewound position. An Index at or past RowCount
-	''' moves RowCount times, which is one step beyond the last row; with RowCount 3 and Index 5,
-	''' that is three moves.
+	''' moves RowCount - 1 times, which reaches the last row; with RowCount 3 and Index 5, that is
+	''' two moves.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

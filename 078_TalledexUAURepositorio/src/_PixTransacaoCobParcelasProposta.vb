@@ -535,11 +535,11 @@ Public MustInherit Class _PixTransacaoCobParcelasProposta
 
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount leaves the cursor past the last row, at EOF. For
-		' example, with RowCount 5, Item(7) rewinds and moves next 5 times.
+		' An index at or past RowCount leaves the cursor on the last row. For example,
+		' with RowCount 5, Item(7) rewinds and moves next 4 times.
 		If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind()
-			For i As Int32 = 0 To MyBase.RowCount - 1
+			For i As Int32 = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 

@@ -1175,11 +1175,11 @@ Public MustInherit Class _PlanInsumo
     ''' values through the typed properties afterwards.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' Index at or past RowCount moves RowCount steps from the first row, leaving the
-        ' cursor past the last row. With 5 rows, Item(7) makes 5 MoveNext calls.
+        ' Index at or past RowCount moves RowCount - 1 steps from the first row, leaving
+        ' the cursor on the last row. With 5 rows, Item(7) makes 4 MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For itemp As Integer = 0 To Me.RowCount - 1
+            For itemp As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

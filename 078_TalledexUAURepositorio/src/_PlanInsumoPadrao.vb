@@ -944,11 +944,11 @@ Public MustInherit Class _PlanInsumoPadrao
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount steps RowCount times from the first row, leaving the cursor
-		' past the last row.
+		' An index at or past RowCount steps RowCount - 1 times from the first row, leaving the
+		' cursor on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i as integer = 0 To MyBase.RowCount - 1
+			For i as integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 

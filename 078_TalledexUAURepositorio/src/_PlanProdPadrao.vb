@@ -2447,12 +2447,12 @@ Private Class MyFields
     ''' </summary>
     Public Shadows Sub Item(Index As Integer)
 
-        ' An index at or past RowCount steps RowCount times from the first row. That leaves the
-        ' cursor after the last row instead of raising an error.
+        ' An index at or past RowCount steps RowCount - 1 times from the first row. That leaves
+        ' the cursor on the last row instead of raising an error.
         If (Index >= MyBase.RowCount) Then
             Me.Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -590,15 +590,15 @@ End Function
 
 ''' <summary>
 ''' Moves to a zero-based row by rewinding and stepping forward. Example: with RowCount 3,
-''' Index 2 makes two MoveNext calls, and Index 5 makes three. Index 0 or any negative value
-''' only rewinds. An Index at or above RowCount always steps RowCount times, one step past
-''' the last row's index.
+''' Index 2 makes two MoveNext calls, and Index 5 makes two. Index 0 or any negative value
+''' only rewinds. An Index at or above RowCount always steps RowCount - 1 times, to the last
+''' row's index.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 Dim i As Integer
 If Index >= MyBase.RowCount Then
 MyBase.Rewind()
-For i = 0 To MyBase.RowCount - 1
+For i = 0 To MyBase.RowCount - 2
 	MyBase.MoveNext()
 Next
 ElseIf Index <= 0 Then

@@ -1206,12 +1206,12 @@ Public MustInherit Class _PlanServ
 
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' Any Index at or past RowCount moves the cursor RowCount steps from the start, which
-        ' leaves it past the last row (EOF). For example, with 5 rows and Index 7, it makes 5
+        ' Any Index at or past RowCount moves the cursor RowCount - 1 steps from the start,
+        ' which leaves it on the last row. For example, with 5 rows and Index 7, it makes 4
         ' MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

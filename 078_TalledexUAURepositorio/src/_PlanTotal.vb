@@ -1246,11 +1246,11 @@ Public MustInherit Class _PlanTotal
 	''' of 3 rewinds and calls MoveNext three times, which lands on the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
-		' When Index is at or past RowCount, the loop calls MoveNext once per row from the first
-		' one, which leaves the cursor after the last row rather than on it.
+		' When Index is at or past RowCount, the loop calls MoveNext once per row after the
+		' first one, which leaves the cursor on the last row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

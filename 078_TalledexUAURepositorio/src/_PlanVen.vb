@@ -1080,16 +1080,16 @@ Partial Public MustInherit Class _PlanVen
 	#Region "Reader"
 	''' <summary>
 	''' Positions the cursor by index, counting from the start. An index of 0 or less stays on
-	''' the first row; an index at or past RowCount moves past the last row. With 5 rows, Index
-	''' 3 calls MoveNext three times and lands on the fourth row, while Index 7 calls it five
-	''' times and ends at EOF.
+	''' the first row; an index at or past RowCount moves to the last row. With 5 rows, Index 3
+	''' calls MoveNext three times and lands on the fourth row, while Index 7 calls it four
+	''' times and ends on the last row.
 	''' </summary>
 	Public Sub Item(Byval Index As Integer)
 
 		Dim i As Integer = 0
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -725,18 +725,18 @@ Public MustInherit Class _PlanVenProd
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
-    ''' at or beyond RowCount leaves the cursor past the last row. An Index of zero or less
-    ''' leaves it on the first row. Every call starts again from the first row, so the cost
-    ''' grows with Index. With 5 rows, Item(2) calls MoveNext twice and lands on the third row,
-    ''' and Item(7) calls it five times.
+    ''' at or beyond RowCount leaves the cursor on the last row. An Index of zero or less leaves
+    ''' it on the first row. Every call starts again from the first row, so the cost grows with
+    ''' Index. With 5 rows, Item(2) calls MoveNext twice and lands on the third row, and Item(7)
+    ''' calls it four times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            ' Stepping RowCount times from the first row ends past the last row. With zero
-            ' rows the loop does not run, and Item(0) takes this branch.
-            For i = 0 To MyBase.RowCount - 1
+            ' Stepping RowCount - 1 times from the first row ends on the last row. With
+            ' zero rows the loop does not run, and Item(0) takes this branch.
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

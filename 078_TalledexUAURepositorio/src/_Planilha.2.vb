@@ -479,14 +479,14 @@ Partial Public MustInherit Class _Planilha
     ''' <summary>
     ''' Moves to a row by position, always starting again from the first row, so the cost grows with
     ''' Index. An Index of zero or less leaves the first row current. An Index at or past RowCount
-    ''' steps RowCount times from the start. For example, with RowCount 3, Index 5 calls MoveNext
-    ''' three times, and Index 2 calls it twice.
+    ''' steps RowCount - 1 times from the start. For example, with RowCount 3, Index 5 calls
+    ''' MoveNext twice, and Index 2 calls it twice.
     ''' </summary>
     Public Sub Item(Index As Integer)
         Dim pos As Integer
         If Index >= RowCount Then
             Rewind()
-            For pos = 0 To RowCount - 1
+            For pos = 0 To RowCount - 2
                 MoveNext()
             Next
             Exit Sub

@@ -547,15 +547,14 @@ Public MustInherit Class _PlanilhaAcServico
     ''' <summary>
     ''' Positions the cursor by stepping forward from the first row, and an out-of-range index is
     ''' clamped rather than rejected. With RowCount 5, Index 2 makes two moves and lands on the
-    ''' third row. Index 0 or -3 stays on the first row. Index 5 or more makes five moves, one step
-    ''' beyond the last row. Every call starts again from the first row, so the cost grows with the
-    ''' index.
+    ''' third row. Index 0 or -3 stays on the first row. Index 5 or more makes four moves, to the
+    ''' last row. Every call starts again from the first row, so the cost grows with the index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1441,9 +1441,9 @@ Public MustInherit Class _PlanilhaCInsOrca
 		
 		''' <summary>
 		''' Positions the cursor by walking from the start. An index of zero or less rewinds to the
-		''' first row. An index at or beyond RowCount takes RowCount steps, which passes the last
-		''' row. Otherwise Index steps reach that zero-based row, for example Index 2 lands on the
-		''' third row.
+		''' first row. An index at or beyond RowCount takes RowCount - 1 steps, which reaches the
+		''' last row. Otherwise Index steps reach that zero-based row, for example Index 2 lands on
+		''' the third row.
 		''' </summary>
 		Public Sub Item(byVal Index as Integer)
 		
@@ -1453,7 +1453,7 @@ Public MustInherit Class _PlanilhaCInsOrca
 	  		
 				MyBase.Rewind()
 	
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 				

@@ -933,8 +933,8 @@ Public MustInherit Class _PlanilhaCInsOrcaGe
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With 3 rows,
-    ''' Index 2 ends on the third row. An Index of 3 or more steps past the last row to EOF, and
-    ''' zero or a negative Index stays on the first row.
+    ''' Index 2 ends on the third row. An Index of 3 or more steps to the last row, and zero or a
+    ''' negative Index stays on the first row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         Dim i As Integer
@@ -943,7 +943,7 @@ Public MustInherit Class _PlanilhaCInsOrcaGe
         If Index >= Me.RowCount Then
             ' Verifica se fica sem registro o recordset após loop
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

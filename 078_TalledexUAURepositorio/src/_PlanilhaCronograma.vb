@@ -961,13 +961,13 @@ Public MustInherit Class _PlanilhaCronograma
 
 		Dim i As Int32
 
-		' An Index at or past RowCount steps past every row. With 5 rows and Index 7, five
-		' MoveNext calls leave the cursor after the last row.
+		' An Index at or past RowCount steps to the last row. With 5 rows and Index 7,
+		' four MoveNext calls leave the cursor on the last row.
 		If Index >= MyBase.RowCount Then
 		
 			MyBase.Rewind()
 		
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		

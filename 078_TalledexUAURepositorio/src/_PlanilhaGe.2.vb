@@ -506,12 +506,12 @@ Partial Public MustInherit Class _PlanilhaGe
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or beyond RowCount calls MoveNext RowCount times from the first row, leaving
-		' the position one past the last row rather than raising an error. With 5 rows, Index 7
-		' moves 5 times.
+		' An index at or beyond RowCount calls MoveNext RowCount - 1 times from the first row,
+		' leaving the position on the last row rather than raising an error. With 5 rows, Index 7
+		' moves 4 times.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -703,7 +703,7 @@ Public MustInherit Class _PlanoContas
         '*********************************************************
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

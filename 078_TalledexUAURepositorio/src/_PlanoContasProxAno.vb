@@ -907,11 +907,10 @@ Public MustInherit Class _PlanoContasProxAno
 
 		' Item positions the cursor by a zero-based index counted from the first row. With
 		' RowCount 3, Item(2) rewinds and takes two steps to the third row. Item(5) or Item(3)
-		' takes three steps, one more than reaching the last row needs. Item(0) or a negative
-		' index stops on the first row.
+		' takes two steps. Item(0) or a negative index stops on the first row.
 		If (Index >= RowCount) Then
 			Rewind()
-			For i as Integer = 0 To RowCount -1
+			For i as Integer = 0 To RowCount -2
 				MoveNext()
 			Next
 			Return

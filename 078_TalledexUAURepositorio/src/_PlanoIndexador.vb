@@ -745,14 +745,14 @@ Public MustInherit Class _PlanoIndexador
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 3 gives three MoveNext
 	''' calls, landing on the fourth row. Zero or a negative index stays on the first row. An
-	''' index of RowCount or more steps RowCount times, which leaves the cursor past the last
-	''' row.
+	''' index of RowCount or more steps RowCount - 1 times, which leaves the cursor on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -876,13 +876,13 @@ Public MustInherit Class _PlanoIndexadorHist
 	Public Sub Item(ByVal Index As Integer)
 		Dim _presentRowIndexPosition As Integer = 0
 
-		' An index at or past RowCount moves RowCount times from the first row, which leaves
-		' the cursor after the last row. Example: RowCount 3 and Index 5 give three MoveNext
-		' calls from row 0.
+		' An index at or past RowCount moves RowCount - 1 times from the first row, which
+		' leaves the cursor on the last row. Example: RowCount 3 and Index 5 give two
+		' MoveNext calls from row 0.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For _presentRowIndexPosition = 0 To (Me.RowCount - 1)
+			For _presentRowIndexPosition = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 

@@ -1384,8 +1384,8 @@ Public MustInherit Class _PlanoSaude
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Zero
     ''' or a negative index stays on the first row. An index at or beyond RowCount steps
-    ''' RowCount times and leaves the cursor after the last row. For example, with RowCount 3
-    ''' and Index 5 there are three MoveNext calls, and with Index 2 there are two, which lands
+    ''' RowCount - 1 times and leaves the cursor on the last row. For example, with RowCount 3
+    ''' and Index 5 there are two MoveNext calls, and with Index 2 there are two, which lands
     ''' on the third row.
     ''' </summary>
     Public Sub Item(Index As Integer)
@@ -1393,7 +1393,7 @@ Public MustInherit Class _PlanoSaude
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For I As Integer = 0 To Me.RowCount - 1
+            For I As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -2236,11 +2236,11 @@ Public MustInherit Class _PlanoSaudeBeneficiarios
        ''' </summary>
        Public Sub Item(  Index as Integer)
 
-           ' An Index at or past RowCount makes RowCount moves from the rewound position. For
-           ' RowCount 3, that is three moves, which steps past the third row.
+           ' An Index at or past RowCount makes RowCount - 1 moves from the rewound position.
+           ' For RowCount 3, that is two moves, which steps to the third row.
            if Index >= Me.RowCount then
                Me.Rewind()
-               For i As Integer = 0 To RowCount-1
+               For i As Integer = 0 To RowCount-2
                    MoveNext()
                Next i
  

@@ -2135,12 +2135,13 @@ Public MustInherit Class _PlanoSaudeDescontos
     ''' n always costs n MoveNext calls, whatever the current position.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount leaves the cursor past the last row. For example, with 5
-        ' rows and Index 7, the loop runs 5 MoveNext calls from the first row and ends at EOF.
+        ' An Index at or beyond RowCount leaves the cursor on the last row. For example, with 5
+        ' rows and Index 7, the loop runs 4 MoveNext calls from the first row and ends on the
+        ' last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

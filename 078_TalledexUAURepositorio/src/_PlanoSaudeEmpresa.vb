@@ -610,15 +610,15 @@ Public MustInherit Class _PlanoSaudeEmpresa
 
     ''' <summary>
     ''' Positions the cursor on the zero-based row Index by rewinding and stepping forward. An Index
-    ''' at or beyond RowCount moves past the last row, and zero or a negative Index stops on the
-    ''' first row. For example, with RowCount 5, Index 2 lands on the third row and Index 7 ends
-    ''' past the fifth.
+    ''' at or beyond RowCount moves to the last row, and zero or a negative Index stops on the first
+    ''' row. For example, with RowCount 5, Index 2 lands on the third row and Index 7 ends on the
+    ''' fifth.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         Dim i As Int32
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To (Me.RowCount - 1)
+            For i = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
             Next i
             Exit Sub

@@ -961,14 +961,14 @@ Public MustInherit Class _PlanoSaudeFaixas
 
     ''' <summary>
     ''' Always rewinds and then moves forward, so the cost grows with Index whatever the current row
-    ''' is. Index 3 lands on the fourth row. Any Index at or above RowCount moves RowCount times,
-    ''' one step past the last row. Zero or a negative Index stays on the first row.
+    ''' is. Index 3 lands on the fourth row. Any Index at or above RowCount moves RowCount - 1
+    ''' times, to the last row. Zero or a negative Index stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' if needed move forward 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

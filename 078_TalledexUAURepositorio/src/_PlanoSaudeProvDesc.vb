@@ -849,14 +849,14 @@ Public MustInherit Class _PlanoSaudeProvDesc
 	''' <summary>
 	''' This positions the recordset by rewinding and then calling MoveNext. Out-of-range input
 	''' is clamped rather than rejected. Index 0 or below stays where Rewind leaves it, and
-	''' Index at or above RowCount makes RowCount calls. With RowCount 5, Index 2 makes two
-	''' calls and Index 9 makes five.
+	''' Index at or above RowCount makes RowCount - 1 calls. With RowCount 5, Index 2 makes two
+	''' calls and Index 9 makes four.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

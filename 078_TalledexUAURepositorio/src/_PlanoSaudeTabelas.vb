@@ -763,14 +763,14 @@ Public MustInherit Class _PlanoSaudeTabelas
 	
 	''' <summary>
 	''' Moves to the zero-based row Index by rewinding and stepping forward. For example, Index 2
-	''' means Rewind and then two MoveNext calls. An Index of RowCount or more steps RowCount times,
-	''' and zero or a negative Index just rewinds.
+	''' means Rewind and then two MoveNext calls. An Index of RowCount or more steps RowCount - 1
+	''' times, and zero or a negative Index just rewinds.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= RowCount Then
 			Me.Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf Index > 0 Then

@@ -682,13 +682,13 @@ Public MustInherit Class _PlanoSaudeTransferencia
 
     ''' <summary>
     ''' Moves the cursor to row Index by rewinding and stepping forward. For example, with RowCount
-    ''' 3, Index 2 takes two MoveNext calls and lands on the third row. Index 5 takes three steps
-    ''' and ends past the last row at EOF. Zero or a negative Index stays on the first row.
+    ''' 3, Index 2 takes two MoveNext calls and lands on the third row. Index 5 takes two steps and
+    ''' ends on the last row. Zero or a negative Index stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

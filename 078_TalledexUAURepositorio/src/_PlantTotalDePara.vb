@@ -1190,11 +1190,11 @@ Public MustInherit Class _PlantTotalDePara
     ''' fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps RowCount times from the first row. This leaves the
-        ' cursor past the last row (EOF) instead of throwing.
+        ' An index at or past RowCount steps RowCount - 1 times from the first row. This leaves
+        ' the cursor on the last row instead of throwing.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

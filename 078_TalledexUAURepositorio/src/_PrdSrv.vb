@@ -2702,15 +2702,15 @@ Public MustInherit Class _PrdSrv
     '/
     Public Sub Item(ByVal Index As Integer)
         ' Moves the cursor Index steps with MoveNext from the row Rewind leaves current. Index
-        ' 0 or less takes no steps, and Index of RowCount or more takes RowCount steps. With
-        ' RowCount 5, Index 2 takes two steps and Index 7 takes five.
+        ' 0 or less takes no steps, and Index of RowCount or more takes RowCount - 1 steps.
+        ' With RowCount 5, Index 2 takes two steps and Index 7 takes four.
         Dim I As Integer
 
-        ' Out-of-range high indexes are clamped to RowCount steps, not rejected.
+        ' Out-of-range high indexes are clamped to RowCount - 1 steps, not rejected.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For I = 0 To MyBase.RowCount - 1
+            For I = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -1174,13 +1174,12 @@ Public MustInherit Class _PreAcompEntrega
     Public Sub Item(ByVal Index As Int32)
         Dim i As Integer
 
-        ' An Index at or past RowCount steps RowCount times from the start, which leaves the
-        ' cursor past the last row rather than on it. With RowCount 3 and Index 5, three MoveNext
-        ' calls are made.
+        ' An Index at or past RowCount steps RowCount - 1 times from the start, which leaves the
+        ' cursor on the last row. With RowCount 3 and Index 5, two MoveNext calls are made.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -2633,15 +2633,15 @@ End Function
 
 ''' <summary>
 ''' Moves the cursor to row Index, counting from 0, by rewinding and stepping. Index &lt;= 0
-''' gives the first row. Index &gt;= RowCount steps RowCount times, one past the last row. With
-''' 5 rows, Item(3) calls MoveNext 3 times and lands on the fourth row, Item(7) calls it 5
-''' times, and Item(-2) only rewinds. Each call starts again from the first row, so cost grows
-''' with Index.
+''' gives the first row. Index &gt;= RowCount steps RowCount - 1 times, to the last row. With 5
+''' rows, Item(3) calls MoveNext 3 times and lands on the fourth row, Item(7) calls it 4 times,
+''' and Item(-2) only rewinds. Each call starts again from the first row, so cost grows with
+''' Index.
 ''' </summary>
 Public Sub Item (ByVal Index as Integer)
 	If Index >= MyBase.RowCount Then 
 		MyBase.Rewind()
-		For i as Integer = 0 To MyBase.RowCount - 1
+		For i as Integer = 0 To MyBase.RowCount - 2
 			MyBase.MoveNext()
 		Next
 		

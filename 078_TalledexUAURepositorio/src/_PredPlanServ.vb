@@ -960,13 +960,13 @@ Public MustInherit Class _PredPlanServ
 		Dim i as Integer
 
 		' This positions the cursor by counting moves from the first row. An Index of RowCount or
-		' more steps past the last row to EOF. Example: with 3 rows and Index 5, three MoveNext
-		' calls leave EOF.
+		' more steps to the last row. Example: with 3 rows and Index 5, two MoveNext calls leave
+		' the cursor on the third row.
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
 
-			For i=0 To Me.RowCount - 1
+			For i=0 To Me.RowCount - 2
 
 				Me.MoveNext()
 

@@ -884,14 +884,14 @@ Public MustInherit Class _PredPlanServOrcaGe
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so each call
     ''' costs up to RowCount moves. Index &lt;= 0 lands on the first row. Index &gt;= RowCount
-    ''' steps RowCount times and ends past the last row. Example: with 5 rows, Index 2 gives the
-    ''' third row and Index 7 gives end-of-file. With 0 rows, any Index only rewinds.
+    ''' steps RowCount - 1 times and ends on the last row. Example: with 5 rows, Index 2 gives
+    ''' the third row and Index 7 gives the last row. With 0 rows, any Index only rewinds.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)        
         Dim i as Integer
         If (Index >= MyBase.RowCount)  Then
             MyBase.Rewind
-            For i = 0 to MyBase.RowCount - 1
+            For i = 0 to MyBase.RowCount - 2
                 
                 MyBase.MoveNext
             Next i

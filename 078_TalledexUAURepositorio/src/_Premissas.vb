@@ -378,14 +378,14 @@ Public MustInherit Class _Premissas
 
     ''' <summary>
     ''' Positions the cursor by walking from the first row. Index &lt;= 0 stays on the first
-    ''' row. Index &gt;= RowCount walks RowCount steps and ends past the last row. Otherwise it
-    ''' takes Index steps, so Index 3 lands on the fourth row.
+    ''' row. Index &gt;= RowCount walks RowCount - 1 steps and ends on the last row. Otherwise
+    ''' it takes Index steps, so Index 3 lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

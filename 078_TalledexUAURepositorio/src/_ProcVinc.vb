@@ -503,15 +503,15 @@ Public MustInherit Class _ProcVinc
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward Index times. The cost grows with
     ''' Index. An Index of zero or less goes to the first row. An Index of RowCount or more
-    ''' leaves the cursor after the last row, at EOF. For example, with RowCount 3, Index 2
-    ''' makes two MoveNext calls and lands on the third row, while Index 5 makes three and ends
-    ''' at EOF.
+    ''' leaves the cursor on the last row. For example, with RowCount 3, Index 2 makes two
+    ''' MoveNext calls and lands on the third row, while Index 5 makes two and ends on the last
+    ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

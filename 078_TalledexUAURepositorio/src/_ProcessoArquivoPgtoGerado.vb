@@ -2197,12 +2197,12 @@ Public MustInherit Class _ProcessoArquivoPgtoGerado
 	''' the fourth row current.
 	''' </summary>
 	Public Sub Item(ByVal [Index] As Integer)
-		' An Index at or past RowCount steps over every row and leaves the cursor past the last
-		' one.
+		' An Index at or past RowCount steps over every row and leaves the cursor on the last
+		' row.
 		If [Index] >= Me.RowCount Then
 			Me.Rewind()
 			For i _
-				As Integer = 0 To Me.RowCount - 1
+				As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf [Index] <= 0 Then

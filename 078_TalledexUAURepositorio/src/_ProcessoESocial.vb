@@ -2573,14 +2573,14 @@ Public MustInherit Class _ProcessoESocial
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, not by jumping, so the cost grows
     ''' with Index. Index 0 or any negative value lands on the first row. Index 2 makes two
-    ''' MoveNext calls and lands on the third row. Any Index at or above RowCount makes RowCount
-    ''' moves and leaves the cursor past the last row.
+    ''' MoveNext calls and lands on the third row. Any Index at or above RowCount makes
+    ''' RowCount - 1 moves and leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

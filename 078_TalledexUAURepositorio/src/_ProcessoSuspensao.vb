@@ -1167,10 +1167,11 @@ Public MustInherit Class _ProcessoSuspensao
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' An index at or beyond RowCount moves RowCount times from the first row, which
-            ' leaves the cursor past the last row. An index of zero or less leaves it on the
-            ' first row. For example, Index 2 calls MoveNext twice and lands on the third row.
-            For ino As Integer = 0 To Me.RowCount - 1
+            ' An index at or beyond RowCount moves RowCount - 1 times from the first row,
+            ' which leaves the cursor on the last row. An index of zero or less leaves it on
+            ' the first row. For example, Index 2 calls MoveNext twice and lands on the third
+            ' row.
+            For ino As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1555,14 +1555,14 @@ Public MustInherit Class _ProdutoContrato
     Public Sub Item(ByVal Index As Int32)
 
 
-        ' An index at or past RowCount rewinds and then steps RowCount times. That leaves the
-        ' cursor after the last row (EOF), not on it. With 5 rows, Item(5) and Item(7) both
-        ' end at EOF, and with no rows, Item(0) just rewinds.
+        ' An index at or past RowCount rewinds and then steps RowCount - 1 times. That leaves
+        ' the cursor on the last row. With 5 rows, Item(5) and Item(7) both end on the last
+        ' row, and with no rows, Item(0) just rewinds.
         If Index >= Me.RowCount Then
             Me.Rewind ()
             Dim i As Integer
 
-            For i=0 To Me.RowCount - 1
+            For i=0 To Me.RowCount - 2
                 Me.MoveNext ()
             Next
             Return

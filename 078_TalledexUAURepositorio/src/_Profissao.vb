@@ -408,14 +408,14 @@ Public MustInherit Class _Profissao
     ''' <summary>
     ''' Moves the cursor by stepping from the first row, so each call costs Index moves.
     ''' Out-of-range values are clamped. For example, with RowCount = 5, Index = 2 lands on the
-    ''' third row, Index &lt;= 0 lands on the first row, and Index = 7 moves 5 times, which leaves
-    ''' the cursor past the last row.
+    ''' third row, Index &lt;= 0 lands on the first row, and Index = 7 moves 4 times, which leaves
+    ''' the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -988,13 +988,13 @@ Public MustInherit Class _ProgramaFormulario
 #Region "Item(Index)"
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or past RowCount leaves the cursor after the last row. For example, with 3
-        ' rows and Index 5 it rewinds and then moves 3 times. Zero and negative values go to the
+        ' An Index at or past RowCount leaves the cursor on the last row. For example, with 3
+        ' rows and Index 5 it rewinds and then moves 2 times. Zero and negative values go to the
         ' first row. Otherwise it moves Index times from the first row, so Index 2 lands on the
         ' third row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

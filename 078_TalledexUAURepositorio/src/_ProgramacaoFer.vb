@@ -1661,11 +1661,11 @@ Public MustInherit Class _ProgramacaoFer
 
 		Dim i As Integer
 
-		' An index at or beyond RowCount advances once per row from the first. An index of zero or
-		' below stays on the first row.
+		' An index at or beyond RowCount advances once per row after the first. An index of zero
+		' or below stays on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -847,14 +847,14 @@ Public MustInherit Class _Programas
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward Index times, so the cost grows with
     ''' Index. With RowCount 5, Item(2) lands on the third row, Item(0) or any negative index lands
-    ''' on the first, and Item(5) or more moves past the last row to EOF.
+    ''' on the first, and Item(5) or more moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 Me.MoveNext()
             Next i
             Exit Sub

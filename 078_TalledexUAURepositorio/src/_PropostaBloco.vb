@@ -867,13 +867,13 @@ Public MustInherit Class _PropostaBloco
 	''' Este método chama Rewind() e depois MoveNext() x número de vezes.
 	''' </summary>
 	Public Overloads Sub Item(ByVal Index As Integer)
-		' An Index at or past RowCount calls MoveNext once per row, RowCount times in all. An
-		' Index of zero or less stays at the first row. Otherwise the cursor lands on the
-		' zero-based row Index; for example, Index 3 rewinds and then moves three times, to the
-		' fourth row.
+		' An Index at or past RowCount calls MoveNext once per row after the first,
+		' RowCount - 1 times in all. An Index of zero or less stays at the first row. Otherwise
+		' the cursor lands on the zero-based row Index; for example, Index 3 rewinds and then
+		' moves three times, to the fourth row.
 		If Index >= MyBase.RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -446,13 +446,14 @@ Public MustInherit Class _PropostaCAP
 	''' <summary>
 	''' Positions the current row by zero-based index. Index 0 or a negative index leaves the
 	''' first row. Index 2 rewinds and then moves twice, which gives the third row. An index of
-	''' RowCount or more moves RowCount times from the first row, which goes past the last row.
+	''' RowCount or more moves RowCount - 1 times from the first row, which goes to the last
+	''' row.
 	''' </summary>
 	Public Sub [Item](ByVal Index as Integer)
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -186,7 +186,7 @@ Public MustInherit Class _PropostaCancelada
       Dim i As Integer
       If Index >= Me.RowCount Then
          Rewind()
-         For i = 0 To Me.RowCount - 1
+         For i = 0 To Me.RowCount - 2
             MoveNext()
          Next
          ' ir para o ultima instancia da classe;

@@ -323,14 +323,14 @@ Public MustInherit Class _PropostaClientes
 
     ''' <summary>
     ''' Positions the cursor by counting moves from the first row. Index values of 0 or less go to
-    ''' the first row. An Index of RowCount or more moves RowCount times, which is one step past the
-    ''' last row. For example, with 5 rows, Item(2) makes two moves and lands on the third row, and
-    ''' Item(9) makes five moves.
+    ''' the first row. An Index of RowCount or more moves RowCount - 1 times, which reaches the last
+    ''' row. For example, with 5 rows, Item(2) makes two moves and lands on the third row, and
+    ''' Item(9) makes four moves.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             MyBase.Rewind()
-            For n As Integer = 0 To (Me.RowCount - 1)
+            For n As Integer = 0 To (Me.RowCount - 2)
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

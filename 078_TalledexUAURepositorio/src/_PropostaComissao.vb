@@ -1721,13 +1721,12 @@ Public MustInherit Class _PropostaComissao
     ''' negative value stops on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past the end makes RowCount moves from the first row. For RowCount 5 and
-        ' Index 9 that is five moves, one more than needed to reach the last row, so the cursor
-        ' ends past the last row.
+        ' An index at or past the end makes RowCount - 1 moves from the first row. For RowCount 5
+        ' and Index 9 that is four moves, so the cursor ends on the last row.
         If Index >= Me.RowCount Then
             Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 MoveNext()
             Next
             Return

@@ -554,13 +554,13 @@ Public MustInherit Class _PropostaComissaoParcelamento
     ''' <summary>
     ''' The cursor is rewound and then stepped forward Index times, so Index is zero-based. For
     ''' example, Index 2 moves twice and lands on the third row. An Index at or beyond RowCount
-    ''' steps once per row, which leaves the cursor past the last row instead of on it.
+    ''' steps once per row after the first, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount() Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

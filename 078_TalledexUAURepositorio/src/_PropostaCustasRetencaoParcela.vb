@@ -916,11 +916,11 @@ End Property
 
         ' Positions the cursor on the zero-based row Index by rewinding and stepping forward.
         ' With 5 rows, Index 2 makes two moves and lands on the third row. Index 5 or more
-        ' makes five moves and ends past the last row. Zero or a negative Index stays on the
+        ' makes four moves and ends on the last row. Zero or a negative Index stays on the
         ' first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i as Integer = 0 To Me.RowCount -1
+            For i as Integer = 0 To Me.RowCount -2
                 Me.MoveNext()
             Next i
         ElseIf Index <=0 Then

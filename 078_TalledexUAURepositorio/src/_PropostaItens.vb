@@ -1312,13 +1312,13 @@ Public MustInherit Class _PropostaItens
     ''' <summary>
     ''' Positions the cursor by zero-based index. For example, Index 2 rewinds and moves forward
     ''' twice, landing on the third row. Index 0 or any negative value lands on the first row.
-    ''' An Index of RowCount or more moves forward RowCount times, one step past the last row.
+    ''' An Index of RowCount or more moves forward RowCount - 1 times, to the last row.
     ''' The cost grows with Index because each call restarts from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         If Index >= RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -1025,18 +1025,18 @@ Public MustInherit Class _PropostaLogParc
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward Index
 	''' times, so the cost grows with Index. With 5 rows, Item(2) rewinds and steps twice,
-	''' landing on the third row. Item(7) steps 5 times, ending past the last row. Item(-1) or
+	''' landing on the third row. Item(7) steps 4 times, ending on the last row. Item(-1) or
 	''' Item(0) stays on the first row. With no rows, Index 0 takes the first branch and the
 	''' loop runs zero times.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' Indexes at or beyond RowCount are clamped to RowCount steps, never more, so the loop
-		' count stays bounded by the row count.
+		' Indexes at or beyond RowCount are clamped to RowCount - 1 steps, never more, so the
+		' loop count stays bounded by the row count.
 		If Index >= Me.RowCount Then
 			Me.Rewind
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext
 			Next
 

@@ -828,15 +828,16 @@ Public MustInherit Class _PropostaModeloParc
 
 	''' <summary>
 	''' This moves by rewinding and stepping forward, so the cost grows with Index. Index &lt;= 0
-	''' lands on the first row. Index &gt;= RowCount steps RowCount times, which moves past the last
-	''' row. For example, with 5 rows, Index 2 makes two MoveNext calls and stops on the third row.
+	''' lands on the first row. Index &gt;= RowCount steps RowCount - 1 times, which moves to the
+	''' last row. For example, with 5 rows, Index 2 makes two MoveNext calls and stops on the third
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 
 		If Index >= Me.RowCount Then
 			Rewind()
 			Dim i As Int32 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				MoveNext()
 			Next 
 				

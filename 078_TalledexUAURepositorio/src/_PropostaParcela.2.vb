@@ -645,7 +645,7 @@ Partial Public MustInherit Class _PropostaParcela
 			'vai para o último registro
 			MyBase.Rewind()
 			Dim i As Integer
-			Dim MaxForIndex As Integer = MyBase.RowCount - 1
+			Dim MaxForIndex As Integer = MyBase.RowCount - 2
 
 			For i = 0 To MaxForIndex
 				MyBase.MoveNext()

@@ -324,14 +324,14 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
     ''' <summary>
     ''' Moves the cursor by rewinding and then calling MoveNext Index times, so Index is zero-based.
     ''' For example, Item(3) makes three MoveNext calls and lands on the fourth row. Zero or a
-    ''' negative Index stays on the first row. An Index at or beyond RowCount makes RowCount calls
-    ''' and leaves the cursor past the last row.
+    ''' negative Index stays on the first row. An Index at or beyond RowCount makes RowCount - 1
+    ''' calls and leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

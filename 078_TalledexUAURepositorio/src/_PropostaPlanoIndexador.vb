@@ -552,9 +552,9 @@ Public MustInherit Class _PropostaPlanoIndexador
 
             Rewind()
 
-            ' This advances RowCount times from the start. It is used for any Index at or
-            ' beyond RowCount.
-            For i = 0 To Me.RowCount - 1
+            ' This advances RowCount - 1 times from the start. It is used for any Index
+            ' at or beyond RowCount.
+            For i = 0 To Me.RowCount - 2
 
                 MoveNext()
 

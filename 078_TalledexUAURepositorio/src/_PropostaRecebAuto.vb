@@ -797,14 +797,14 @@ Public MustInherit Class _PropostaRecebAuto
 	''' <summary>
 	''' Positions the cursor by zero-based index by rewinding and stepping forward, so cost grows
 	''' with Index. Index 0, or any negative value, leaves the first row current. Index equal to or
-	''' above RowCount steps RowCount times from the first row, past the last one. With 10 rows,
-	''' Item(3) makes the fourth row current and Item(15) moves 10 times, ending after the tenth
-	''' row. With no rows any index only rewinds.
+	''' above RowCount steps RowCount - 1 times from the first row, to the last row. With 10 rows,
+	''' Item(3) makes the fourth row current and Item(15) moves 9 times, ending on the tenth row.
+	''' With no rows any index only rewinds.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

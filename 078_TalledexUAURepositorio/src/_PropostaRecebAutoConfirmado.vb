@@ -2995,16 +2995,16 @@ Public MustInherit Class _PropostaRecebAutoConfirmado
 
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
-	''' of 0 or below stays on the first row. An Index of RowCount or more steps RowCount times,
-	''' which moves one past the last row. For example, Index 3 of 10 rows makes three MoveNext
+	''' of 0 or below stays on the first row. An Index of RowCount or more steps RowCount - 1
+	''' times, which moves to the last row. For example, Index 3 of 10 rows makes three MoveNext
 	''' calls and lands on the fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' Out-of-range indexes are not rejected. The cursor is left one past the last row.
+		' Out-of-range indexes are not rejected. The cursor is left on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For iCount As Integer = 0 To MyBase.RowCount - 1
+			For iCount As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -2639,15 +2639,14 @@ End Class
 #Region "Rewind"
 	''' <summary>
 	''' Positions the cursor by zero-based index. For example, Index 2 rewinds and calls
-	''' MoveNext twice, landing on the third row. An Index at or past RowCount moves past the
+	''' MoveNext twice, landing on the third row. An Index at or past RowCount moves to the
 	''' last row; zero or a negative Index lands on the first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
-	    ' RowCount calls to MoveNext from the first row leave the cursor past the last row, at
-	    ' EOF.
+	    ' RowCount - 1 calls to MoveNext from the first row leave the cursor on the last row.
 	    If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount -1
+			For i As Integer = 0 To MyBase.RowCount -2
 				 MyBase.MoveNext()
 			Next
 

@@ -1347,13 +1347,13 @@ Public MustInherit Class _PropostaRecebePgtoCartao
 	''' Index leaves the cursor on the first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
-		' When Index is at or beyond RowCount, the cursor moves RowCount times from the first
-		' row and ends one position past the last row instead of on a record. With 5 rows and
-		' Index 9, it makes five MoveNext calls.
+		' When Index is at or beyond RowCount, the cursor moves RowCount - 1 times from the
+		' first row and ends on the last row. With 5 rows and Index 9, it makes four MoveNext
+		' calls.
 		If Index >= Me.RowCount() Then
 
 			Me.Rewind()
-			For cont As Integer = 0 To (Me.RowCount - 1)
+			For cont As Integer = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 			Return

@@ -285,12 +285,12 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
     ''' example, Index 3 rewinds and then calls MoveNext three times, landing on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount calls MoveNext RowCount times, one step beyond the last
-        ' row, so the cursor ends past the end of the set instead of raising an error.
+        ' An Index at or past RowCount calls MoveNext RowCount - 1 times, to the last row, so
+        ' the cursor ends on the last row of the set instead of raising an error.
         If (Index >= RowCount) Then
             Rewind()
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

@@ -1498,13 +1498,13 @@ Public MustInherit Class _PropostaShopping
     ''' </summary>
     Public Shadows Sub Item(Index As Integer)
 
-        ' An Index at or past RowCount steps RowCount times from the start, which ends after the
-        ' last row; 10 rows take 10 steps. With no rows, any Index of 0 or more takes this branch
+        ' An Index at or past RowCount steps RowCount - 1 times from the start, which ends on the
+        ' last row; 10 rows take 9 steps. With no rows, any Index of 0 or more takes this branch
         ' and only rewinds.
         If (index >= Me.RowCount) Then
 
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount -1
+            For i As Integer = 0 To Me.RowCount -2
                 Me.MoveNext()
             Next
             Return

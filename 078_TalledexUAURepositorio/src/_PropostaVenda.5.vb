@@ -273,12 +273,12 @@ Partial Public MustInherit Class _PropostaVenda
     Public Sub Item(ByVal Index As Int32)
         Dim i As Int32
 
-        ' When Index is at or beyond RowCount, the loop moves RowCount times, which leaves the
-        ' cursor past the last row.
+        ' When Index is at or beyond RowCount, the loop moves RowCount - 1 times, which leaves
+        ' the cursor on the last row.
         If Index >= RowCount Then
             Rewind()
 
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next i
         Else

@@ -520,7 +520,7 @@ Public MustInherit Class _PropostaVendaSeguro
     ''' <summary>
     ''' Positions the cursor by walking from the first row. Index 0 or negative stops at the
     ''' first row. Index 3 rewinds and moves three times, landing on the fourth row. An Index at
-    ''' or beyond RowCount, such as 9 with 5 rows, moves 5 times and ends past the last row.
+    ''' or beyond RowCount, such as 9 with 5 rows, moves 4 times and ends on the last row.
     ''' Each call costs Index moves, so visiting every row this way grows quadratically.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
@@ -528,7 +528,7 @@ Public MustInherit Class _PropostaVendaSeguro
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -627,11 +627,12 @@ End Function
 ''' </summary>
 Public Sub Item(Index As Integer)
 
-	' An Index at or past RowCount steps RowCount times, which leaves the cursor past the last
-	' row. With RowCount 5 and Index 9 it moves five times. With RowCount 0 it only rewinds.
+	' An Index at or past RowCount steps RowCount - 1 times, which leaves the cursor on the
+	' last row. With RowCount 5 and Index 9 it moves four times. With RowCount 0 it only
+	' rewinds.
 	If Index >= Me.RowCount Then
 		Me.Rewind()
-		For Counter As Integer = 0 To Me.RowCount - 1
+		For Counter As Integer = 0 To Me.RowCount - 2
 			Me.MoveNext()
 		Next
 	ElseIf Index <= 0 Then

@@ -381,11 +381,11 @@ End Function
 
         Dim _FinalIndex As Integer = 0
 
-        ' Index at or beyond RowCount rewinds and then steps RowCount times, which leaves the
-        ' cursor past the last row.
+        ' Index at or beyond RowCount rewinds and then steps RowCount - 1 times, which leaves
+        ' the cursor on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            _FinalIndex = MyBase.RowCount - 1
+            _FinalIndex = MyBase.RowCount - 2
             For counter As Integer = 0 To _FinalIndex
                 MyBase.MoveNext()
             Next

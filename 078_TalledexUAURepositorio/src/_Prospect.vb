@@ -605,15 +605,14 @@ Public MustInherit Class _Prospect
     ''' <summary>
     ''' Positions the cursor on a zero-based row. Index 2 rewinds and then moves twice, landing on
     ''' the third row. Index 0 or below goes to the first row. Index at or beyond RowCount moves
-    ''' RowCount times, which leaves the cursor past the last row.
+    ''' RowCount - 1 times, which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Dim a As Integer
             Me.Rewind()
-            ' Moving RowCount times from the first row ends one step beyond the last row, not on
-            ' it.
-            For a = 0 To Me.RowCount - 1
+            ' Moving RowCount - 1 times from the first row ends on the last row.
+            For a = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -428,11 +428,10 @@ Public MustInherit Class _ProspectAgrupRelacionamento
 	''' the first row. An Index of 2 makes two moves and lands on the third row.
 	''' </summary>
 	Public Sub Item (ByVal Index As Integer)
-		' An Index at or past RowCount makes RowCount moves from the first row, one more than
-		' reaching the last row needs.
+		' An Index at or past RowCount makes RowCount - 1 moves from the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For count As Integer = 0 To Me.RowCount - 1
+			For count As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

@@ -401,15 +401,15 @@ Public MustInherit Class _ProspectComentAcomp
 
 	''' <summary>
 	''' Moves the cursor by counting MoveNext calls from the first row. Index is clamped: 0 or less
-	''' stays on the first row. RowCount or more makes RowCount moves, which goes beyond the last
+	''' stays on the first row. RowCount or more makes RowCount - 1 moves, which goes to the last
 	''' row. Example: with 3 rows, Item(2) makes 2 moves and ends on the third row, while Item(5)
-	''' makes 3 moves.
+	''' makes 2 moves.
 	''' </summary>
 	Public Sub Item(ByVal [Index] As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			MyBase.Rewind()
-            For i = 0 To Me.RowCount - 1 Step 1
+            For i = 0 To Me.RowCount - 2 Step 1
                 MyBase.MoveNext()
             Next i
 		ElseIf Index <= 0 Then

@@ -579,8 +579,8 @@ Public MustInherit Class _ProspectDependente
     ''' <summary>
     ''' Positions the cursor by counting from the first row, so the cost grows with Index. Index
     ''' 3 with 10 rows makes three MoveNext calls and lands on the fourth row. Index 0 or below
-    ''' gives the first row. An Index of RowCount or more steps past every row and leaves the
-    ''' cursor at the end.
+    ''' gives the first row. An Index of RowCount or more steps to the last row and leaves the
+    ''' cursor there.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -588,7 +588,7 @@ Public MustInherit Class _ProspectDependente
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

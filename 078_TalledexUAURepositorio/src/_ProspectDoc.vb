@@ -714,15 +714,15 @@ Public class ProspectDocColumnNames
 	
 	''' <summary>
 	''' Positions the cursor by walking from the first row, so the cost grows with Index. Index
-	''' at or below 0 lands on the first row. Index at or past RowCount moves RowCount times and
-	''' ends past the last row. Example with RowCount = 5: Item(2) makes two moves and reaches
-	''' the third row; Item(9) makes five moves and ends past the end; Item(-1) stays on the
+	''' at or below 0 lands on the first row. Index at or past RowCount moves RowCount - 1 times
+	''' and ends on the last row. Example with RowCount = 5: Item(2) makes two moves and reaches
+	''' the third row; Item(9) makes four moves and ends on the last row; Item(-1) stays on the
 	''' first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			Me.Rewind()
-			For ctr As Integer = 0 To MyBase.RowCount - 1
+			For ctr As Integer = 0 To MyBase.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

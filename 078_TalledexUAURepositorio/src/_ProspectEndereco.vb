@@ -1920,9 +1920,9 @@ Public MustInherit Class _ProspectEndereco
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
-    ''' Index of zero or below lands on the first row. An Index of RowCount or more steps past
-    ''' every row and leaves the cursor after the last one. For example, Index 3 rewinds and
-    ''' then calls MoveNext three times, which lands on the fourth row.
+    ''' Index of zero or below lands on the first row. An Index of RowCount or more steps to the
+    ''' last row and leaves the cursor there. For example, Index 3 rewinds and then calls
+    ''' MoveNext three times, which lands on the fourth row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -1930,7 +1930,7 @@ Public MustInherit Class _ProspectEndereco
         ' takes this branch and the loop below runs zero times.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2009,13 +2009,12 @@ Public MustInherit Class _ProspectFis
 	''' calls.
 	''' </summary>
 	Public Sub Item(Byval Index as Integer)
-        ' An Index at or past RowCount calls MoveNext RowCount times from the first row. This
-        ' leaves the cursor past the last row rather than on it: with five rows, Index 7 moves
-        ' five times.
+        ' An Index at or past RowCount calls MoveNext RowCount - 1 times from the first row.
+        ' This leaves the cursor on the last row: with five rows, Index 7 moves four times.
         If (Index >= Me.RowCount) Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 			Return

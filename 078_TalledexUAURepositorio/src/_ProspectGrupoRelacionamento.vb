@@ -540,11 +540,11 @@ Public MustInherit Class _ProspectGrupoRelacionamento
 
 Public Sub Item(ByVal Index As Integer)
 	Dim i, Pos, EndPos As Integer
-	' An Index at or beyond RowCount moves past the last row, leaving the cursor at EOF. For
-	' example, with RowCount 3, Index 5 gives three MoveNext calls from the first row.
+	' An Index at or beyond RowCount moves to the last row. For example, with RowCount 3,
+	' Index 5 gives two MoveNext calls from the first row.
 	If Index >= Me.RowCount Then
 		Me.Rewind()
-		EndPos = Me.RowCount - 1
+		EndPos = Me.RowCount - 2
 		For i = 0 To EndPos
 			Me.MoveNext()
 		Next

@@ -548,15 +548,14 @@ Public MustInherit Class _ProspectHistoricoRespons
 		
 	''' <summary>
 	''' Moves the cursor to the row at a zero-based Index, clamped to the available rows. Index
-	''' &lt;= 0 gives the first row. Index &gt;= RowCount moves past the last row, leaving the
-	''' cursor at EOF. For example, Index 2 means a rewind followed by two MoveNext calls, which
-	''' lands on the third row.
+	''' &lt;= 0 gives the first row. Index &gt;= RowCount moves to the last row. For example,
+	''' Index 2 means a rewind followed by two MoveNext calls, which lands on the third row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next 
 		ElseIf Index <= 0 Then

@@ -778,12 +778,12 @@ Public MustInherit Class _ProspectInteresse
 	
 	Public Sub Item( Index as Integer)
 		
-		' An out-of-range index does not throw; it is clamped. From the first row, RowCount steps
-		' is one step past the last row, because the last row needs RowCount - 1 steps. For
-		' example, with 3 rows and Index 5 the cursor makes 3 steps.
+		' An out-of-range index does not throw; it is clamped. From the first row, RowCount - 1
+		' steps reach the last row. For example, with 3 rows and Index 5 the cursor makes 2
+		' steps.
 		If Index >= RowCount then
 			Me.Rewind()
-			For i as Integer = 0 to RowCount -1 
+			For i as Integer = 0 to RowCount -2 
 				Me.MoveNext()
 			Next
 			Exit sub

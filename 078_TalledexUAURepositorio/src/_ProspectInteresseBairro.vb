@@ -308,14 +308,14 @@ Public MustInherit Class _ProspectInteresseBairro
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index &lt;=
     ''' 0 gives the first row. For example, Index 2 rewinds and calls MoveNext twice, landing on the
-    ''' third row. With RowCount 3 and Index 5, it calls MoveNext three times from the first row,
-    ''' one step past the last row.
+    ''' third row. With RowCount 3 and Index 5, it calls MoveNext twice from the first row, to the
+    ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

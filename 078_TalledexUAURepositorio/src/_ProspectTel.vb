@@ -822,8 +822,7 @@ Public MustInherit Class _ProspectTel
 	''' <summary>
 	''' Moves the cursor to the row at a zero-based Index by rewinding and stepping forward. With
 	''' RowCount 5, Index 2 makes two MoveNext calls and lands on the third row. Index 0 or any
-	''' negative value stays on the first row. Index 5 or more makes five MoveNext calls, one more
-	''' than is needed to reach the last row.
+	''' negative value stays on the first row. Index 5 or more makes four MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -831,7 +830,7 @@ Public MustInherit Class _ProspectTel
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -90,12 +90,12 @@ Partial Public MustInherit Class _ProvDesc
         ' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Callers
         ' that page through rows pay a linear walk on every call.
         Dim i As Integer
-        ' An index at or past the end is not clamped to the last row. The cursor is rewound and
-        ' moved RowCount times, so it ends one step past the last row. Example: with 5 rows and
-        ' Index 7, there are 5 MoveNext calls.
+        ' An index at or past the end is clamped to the last row. The cursor is rewound and
+        ' moved RowCount - 1 times, so it ends on the last row. Example: with 5 rows and Index
+        ' 7, there are 4 MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 Me.MoveNext()
             Next i
             Exit Sub

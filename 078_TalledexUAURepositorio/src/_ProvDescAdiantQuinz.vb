@@ -510,11 +510,11 @@ Public MustInherit Class _ProvDescAdiantQuinz
 	''' example, Index 3 rewinds and makes 3 MoveNext calls, landing on the fourth row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
-		' An Index at or beyond RowCount makes RowCount moves from the first row, which leaves the
-		' cursor after the last row.
+		' An Index at or beyond RowCount makes RowCount - 1 moves from the first row, which leaves
+		' the cursor on the last row.
 		If (Index >= RowCount) Then
 			Rewind
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext
 			Next
 			Exit Sub

@@ -890,12 +890,12 @@ Public MustInherit Class _ProvDescCalc
 
         ' The cursor is positioned by rewinding and stepping forward, so the cost grows with
         ' Index. Index is zero-based: 3 rewinds and moves three times, landing on the fourth row.
-        ' An Index at or past RowCount moves RowCount times and leaves the cursor past the last
-        ' row; for example, RowCount 5 with Index 7 gives five moves. A zero or negative Index
+        ' An Index at or past RowCount moves RowCount - 1 times and leaves the cursor on the last
+        ' row; for example, RowCount 5 with Index 7 gives four moves. A zero or negative Index
         ' stays on the first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

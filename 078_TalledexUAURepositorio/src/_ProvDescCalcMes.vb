@@ -1575,18 +1575,18 @@ Public MustInherit Class _ProvDescCalcMes
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and stepping forward. For example, with
 	''' RowCount 5, Index 2 gives two MoveNext calls and lands on the third row. Index 5 or more
-	''' steps five times and leaves the cursor past the last row. Zero or a negative index stays on
+	''' steps four times and leaves the cursor on the last row. Zero or a negative index stays on
 	''' the first row.
 	''' </summary>
 	Public Sub Item(byval Index As Integer)
 		
     	' This out-of-range branch must run before the Index <= 0 check so that any index at or
-    	' beyond RowCount ends past the last row.
+    	' beyond RowCount ends on the last row.
     	If Index >= Me.RowCount Then
     		
     		Me.Rewind
     		
-    		For i As Integer = 0 To Me.RowCount -1
+    		For i As Integer = 0 To Me.RowCount -2
     			Me.MoveNext
     		Next
     		

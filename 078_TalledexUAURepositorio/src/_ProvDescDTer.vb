@@ -1571,12 +1571,12 @@ Partial Public MustInherit Class _ProvDescDTer
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. Example: Index 2 rewinds and steps twice,
 	''' landing on the third row. Index &lt;= 0 stays on the first row. Index &gt;= RowCount steps
-	''' RowCount times, past the last row, instead of clamping.
+	''' RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

@@ -238,13 +238,13 @@ Partial Public MustInherit Class _ProvDescEmp
     ''' <summary>
     ''' Navigation always restarts from the first row and steps forward, so the cost grows with
     ''' Index. For example, Index 3 rewinds and then moves three times. Zero or negative rewinds
-    ''' only. Index at or past RowCount moves RowCount times.
+    ''' only. Index at or past RowCount moves RowCount - 1 times.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2155,16 +2155,16 @@ Public MustInherit Class _ProvDescFerias
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
-    ''' grows with Index. An index at or past RowCount leaves the cursor past the last row; zero or
-    ''' a negative index leaves it on the first row. With 3 rows, Index 2 takes two steps to the
-    ''' third row, while Index 5 takes three steps and ends past the end.
+    ''' grows with Index. An index at or past RowCount leaves the cursor on the last row; zero or a
+    ''' negative index leaves it on the first row. With 3 rows, Index 2 takes two steps to the
+    ''' third row, while Index 5 takes two steps and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For int As Integer = 0 To MyBase.RowCount - 1
+            For int As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

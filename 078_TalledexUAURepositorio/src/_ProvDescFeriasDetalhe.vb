@@ -379,12 +379,12 @@ Public MustInherit Class _ProvDescFeriasDetalhe
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount moves RowCount steps from the start, which leaves the
-        ' cursor past the last row.
+        ' An index at or past RowCount moves RowCount - 1 steps from the start, which leaves
+        ' the cursor on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For count As Integer = 0 To (MyBase.RowCount - 1)
+            For count As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
 

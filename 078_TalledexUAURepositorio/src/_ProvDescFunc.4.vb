@@ -291,12 +291,12 @@ Partial Public MustInherit Class _ProvDescFunc
 	' Atalho para rewind e um moveNext
 	'==================================================
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or beyond RowCount moves past the last row. For example, with RowCount 3
-		' and Index 5, it makes three MoveNext calls from the first row.
+		' An index at or beyond RowCount moves to the last row. For example, with RowCount 3
+		' and Index 5, it makes two MoveNext calls from the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim count As Integer
-			For count = 0 To Me.RowCount - 1
+			For count = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1911,9 +1911,9 @@ Partial Public MustInherit Class _ProvDescRescisao
 	#Region "GoToIndex"
     ''' <summary>
     ''' Moves the cursor to zero-based row Index by rewinding and stepping forward, so each call
-    ''' costs Index moves. An Index at or beyond RowCount leaves the cursor past the last row, and
+    ''' costs Index moves. An Index at or beyond RowCount leaves the cursor on the last row, and
     ''' zero or negative leaves it on the first row. Example: with RowCount 5, Item(2) rewinds and
-    ''' moves twice to the third row, while Item(7) moves five times and ends past the last row.
+    ''' moves twice to the third row, while Item(7) moves four times and ends on the last row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
@@ -1921,7 +1921,7 @@ Partial Public MustInherit Class _ProvDescRescisao
 
             MyBase.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -862,8 +862,8 @@ Public MustInherit Class _ProvDescTarefa
 
     ''' <summary>
     ''' Positions the cursor by zero-based index from a fresh Rewind. An Index of 3 makes three
-    ''' MoveNext calls and lands on the fourth row. An Index of RowCount or more moves RowCount
-    ''' times, past the last row. An Index of zero or less stays on the first row.
+    ''' MoveNext calls and lands on the fourth row. An Index of RowCount or more moves
+    ''' RowCount - 1 times, to the last row. An Index of zero or less stays on the first row.
     ''' </summary>
     Public Shadows Sub Item(ByVal Index As Integer)
 
@@ -871,7 +871,7 @@ Public MustInherit Class _ProvDescTarefa
 
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount -1
+            For i As Integer = 0 To Me.RowCount -2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

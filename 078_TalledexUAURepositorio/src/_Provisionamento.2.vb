@@ -535,7 +535,7 @@ Partial Public MustInherit Class _Provisionamento
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 3
 	''' means Rewind plus three MoveNext calls, landing on the fourth row. A negative or zero Index
-	''' stays on the first row. An Index at or above RowCount steps RowCount times, the same as
+	''' stays on the first row. An Index at or above RowCount steps RowCount - 1 times, the same as
 	''' Index = RowCount.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
@@ -543,7 +543,7 @@ Partial Public MustInherit Class _Provisionamento
 		Dim Count As Int32
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For Count = 0 To Me.RowCount - 1
+			For Count = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		Else

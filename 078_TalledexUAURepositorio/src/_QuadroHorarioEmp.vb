@@ -1308,12 +1308,12 @@ Public MustInherit Class _QuadroHorarioEmp
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and stepping forward. With 5 rows, Index 3
 	''' makes three MoveNext calls and lands on the fourth row. Index 0 or a negative index stays on
-	''' the first row. Index 5 or more makes 5 calls, which steps past the last row.
+	''' the first row. Index 5 or more makes 4 calls, which steps to the last row.
 	''' </summary>
 	Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For I As Integer = 0 To MyBase.RowCount - 1
+			For I As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1992,7 +1992,7 @@ Public MustInherit Class _QualiForReferencia
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With
 	''' RowCount 5: Index 2 steps twice, to the third row. Index 0 or any negative value stays
-	''' on the first row. Index 5 or more steps five times, leaving the cursor past the last
+	''' on the first row. Index 5 or more steps four times, leaving the cursor on the last
 	''' row. Each call costs up to RowCount moves from the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
@@ -2000,7 +2000,7 @@ Public MustInherit Class _QualiForReferencia
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -534,13 +534,13 @@ Public MustInherit Class _QualificaFornecedor
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
-        ' Any index at or past RowCount leaves the cursor past the last row, at EOF. Rewind
-        ' followed by RowCount calls to MoveNext gets there; with 3 rows, three moves from row
-        ' 0 end after row 2.
+        ' Any index at or past RowCount leaves the cursor on the last row. Rewind followed by
+        ' RowCount - 1 calls to MoveNext gets there; with 3 rows, two moves from row 0 end on
+        ' row 2.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim I As Integer
-            For I = 0 To Me.RowCount - 1
+            For I = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -1042,13 +1042,13 @@ Public MustInherit Class _QualificacaoRh
 	''' <summary>
 	''' Moves the cursor to a zero-based row position by rewinding and stepping forward. For
 	''' example, Index 3 makes three MoveNext calls and lands on the fourth row. Zero or negative
-	''' values stay on the first row. Index at or beyond RowCount steps RowCount times, which moves
-	''' past the last row.
+	''' values stay on the first row. Index at or beyond RowCount steps RowCount - 1 times, which
+	''' moves to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -288,14 +288,14 @@ Public MustInherit Class _Questionario
 
 	''' <summary>
 	''' Moves the cursor to the row at Index, counting from zero. Negative and zero indexes go to
-	''' the first row. An index at or past RowCount advances RowCount times from the first row, one
-	''' step beyond the last row. For example, with 3 rows, Item(5) calls MoveNext 3 times.
+	''' the first row. An index at or past RowCount advances RowCount - 1 times from the first row,
+	''' to the last row. For example, with 3 rows, Item(5) calls MoveNext 2 times.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

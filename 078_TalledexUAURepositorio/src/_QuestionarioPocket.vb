@@ -805,13 +805,13 @@ Partial Public MustInherit Class _QuestionarioPocket
 		''' <summary>
 		''' Moves the cursor to zero-based row Index by rewinding and stepping forward. With
 		''' RowCount 5: Index 2 ends on the third row; 0 or any negative value stays on the first; 5
-		''' or more steps forward five times, one step past the last row.
+		''' or more steps forward four times, to the last row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			Dim i As Integer
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

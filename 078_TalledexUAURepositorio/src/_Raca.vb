@@ -274,12 +274,12 @@ Public MustInherit Class _Raca
 	Private _joins As JoinsProxy = Nothing
 
 	Public Sub Item(ByVal Index As Integer)
-		' Rows are counted from zero. With RowCount 5 and Index 7 the cursor rewinds and moves 5
-		' times, ending past the last row. An Index of 0 or below goes to the first row. An Index
+		' Rows are counted from zero. With RowCount 5 and Index 7 the cursor rewinds and moves 4
+		' times, ending on the last row. An Index of 0 or below goes to the first row. An Index
 		' of 2 moves twice and lands on the third row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

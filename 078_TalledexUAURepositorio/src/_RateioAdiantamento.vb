@@ -1297,13 +1297,13 @@ Public MustInherit Class _RateioAdiantamento
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each call
 	''' costs up to RowCount moves. With 5 rows, Index 3 lands on the fourth row. Index 5 or more
-	''' steps past the last row, and Index 0 or below lands on the first.
+	''' steps to the last row, and Index 0 or below lands on the first.
 	''' </summary>
 	Public sub Item(Index as Integer)
 		Dim i As Integer
 		If(Index >= Me.RowCount) Then
 			Me.Rewind
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		else

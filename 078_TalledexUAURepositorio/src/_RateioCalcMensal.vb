@@ -819,11 +819,11 @@ Public MustInherit Class _RateioCalcMensal
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index at or past RowCount moves RowCount times from the start, which leaves the
-        ' cursor after the last row. For example, with 3 rows, Item(5) makes 3 moves.
+        ' An index at or past RowCount moves RowCount - 1 times from the start, which leaves
+        ' the cursor on the last row. For example, with 3 rows, Item(5) makes 2 moves.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

@@ -949,12 +949,12 @@ Public MustInherit Class _RateioCalculo
     ''' Index. With RowCount 3, Item(2) makes two MoveNext calls and lands on the third row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount steps RowCount times from the start, which leaves the
-        ' position past the last row. With RowCount 3, Item(5) makes three MoveNext calls and
-        ' ends at EOF.
+        ' An index at or past RowCount steps RowCount - 1 times from the start, which leaves
+        ' the position on the last row. With RowCount 3, Item(5) makes two MoveNext calls and
+        ' ends on the last row.
         If Index >= (MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -736,12 +736,11 @@ Public MustInherit Class _RateioDecTerc
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         ' When Index is at or beyond RowCount, the cursor rewinds and then MoveNext is called
-        ' RowCount times, which steps once past the last row. With 5 rows and Index 9, the
-        ' cursor ends after row 5, not on it. Check EOF before reading fields after such a
-        ' call.
+        ' RowCount - 1 times, which steps to the last row. With 5 rows and Index 9, the
+        ' cursor ends on row 5.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

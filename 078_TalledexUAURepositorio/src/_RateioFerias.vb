@@ -947,15 +947,15 @@ Public MustInherit Class _RateioFerias
 	
 	''' <summary>
 	''' Moves the cursor by stepping from the first row, so the cost grows with Index. If Index is
-	''' at or beyond RowCount, the loop takes RowCount steps and ends past the last row. If Index is
-	''' zero or negative, the cursor stays on the first row. With RowCount 3, Index 2 lands on the
-	''' third row and Index 5 ends past the end.
+	''' at or beyond RowCount, the loop takes RowCount - 1 steps and ends on the last row. If Index
+	''' is zero or negative, the cursor stays on the first row. With RowCount 3, Index 2 lands on
+	''' the third row and Index 5 ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Dim contador As Integer
 			Me.Rewind()
-			For contador = 0 To Me.RowCount - 1
+			For contador = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next 
 		Else

@@ -2212,11 +2212,11 @@ Public MustInherit Class _RateioRescisao
 	Public Sub Item(Index As Integer)
 
 		Dim i As Integer
-        ' An Index at or past RowCount moves RowCount times from the start, leaving the cursor
-        ' after the last row instead of raising an error.
+        ' An Index at or past RowCount moves RowCount - 1 times from the start, leaving the
+        ' cursor on the last row instead of raising an error.
         If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For  i = 0 To MyBase.RowCount - 1
+			For  i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

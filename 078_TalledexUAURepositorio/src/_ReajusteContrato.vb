@@ -1155,14 +1155,14 @@ Public MustInherit Class _ReajusteContrato
 	''' <summary>
 	''' Moves to a zero-based row by rewinding and stepping forward, so each call costs Index steps.
 	''' With RowCount 3, Index 2 makes two MoveNext calls and lands on the third row. Index 5 makes
-	''' three calls and leaves the cursor past the last row. Index 0 or any negative value stays on
-	''' the first row.
+	''' two calls and leaves the cursor on the last row. Index 0 or any negative value stays on the
+	''' first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -587,19 +587,18 @@ End Function
 
 ''' <summary>
 ''' Moves the cursor to row Index, counting from 0. An Index at or past RowCount leaves the
-''' cursor past the last row, and an Index of 0 or less leaves it on the first row. For example,
-''' with RowCount 3, Item(5) rewinds and calls MoveNext 3 times, Item(2) calls it twice and
+''' cursor on the last row, and an Index of 0 or less leaves it on the first row. For example,
+''' with RowCount 3, Item(5) rewinds and calls MoveNext 2 times, Item(2) calls it twice and
 ''' lands on the third row, and Item(-1) only rewinds.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
 
        Dim i As Integer
 
-       ' RowCount MoveNext calls from the first row step beyond the last row, so the view ends at
-       ' EOF rather than on a row.
+       ' RowCount - 1 MoveNext calls from the first row step to the last row.
        If Index >= MyBase.RowCount Then
            MyBase.Rewind()
-           For i = 0 To MyBase.RowCount - 1
+           For i = 0 To MyBase.RowCount - 2
                MyBase.MoveNext()
            Next
 

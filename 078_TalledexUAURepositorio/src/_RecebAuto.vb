@@ -2082,16 +2082,15 @@ End Class
 	''' <summary>
 	''' Moves the cursor by stepping from the first row, so the cost grows with Index. Index is
 	''' zero-based: 0 or any negative value leaves the cursor on the first row, 2 calls MoveNext
-	''' twice and lands on the third row. Any Index at or past RowCount steps RowCount times, which
-	''' leaves the cursor past the last row rather than on it. For example, with 5 rows, Item(7)
-	''' makes 5 moves.
+	''' twice and lands on the third row. Any Index at or past RowCount steps RowCount - 1 times,
+	''' which leaves the cursor on the last row. For example, with 5 rows, Item(7) makes 4 moves.
 	''' </summary>
 	Public Sub Item( Index As Integer )
         ' This branch is checked first, so with zero rows every Index lands here. The loop then
         ' runs no times and the cursor stays where Rewind put it.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -3309,12 +3309,12 @@ Public MustInherit Class _RecebAutoConfirmado
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or past RowCount steps RowCount times and ends one move past the last row.
-		' For example, with 3 rows and Index 5 there are three MoveNext calls.
+		' An Index at or past RowCount steps RowCount - 1 times and ends on the last row. For
+		' example, with 3 rows and Index 5 there are two MoveNext calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			' Returns here so the Index checks below do not rewind the cursor again.

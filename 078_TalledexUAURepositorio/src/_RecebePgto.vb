@@ -738,10 +738,10 @@ Public MustInherit Class _RecebePgto
 		If Index >= Me.RowCount Then
 			' 1. Se o pedido estiver fora do RecordSet, avalia tudo
 			Me.Rewind()
-			' Index equal to or beyond RowCount steps past every row and leaves the cursor past
-			' the last one. With RowCount 0, Index 0 takes this branch, and the loop from 0 to -1
-			' does nothing beyond the Rewind.
-			For t as Integer = 0 To Me.RowCount - 1
+			' Index equal to or beyond RowCount steps to the last row and leaves the cursor
+			' there. With RowCount 0, Index 0 takes this branch, and the loop from 0 to -2 does
+			' nothing beyond the Rewind.
+			For t as Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next 
 

@@ -2049,13 +2049,13 @@ Public MustInherit Class _RecebePgtoCartao
     Public Sub Item(ByVal Index As Integer)
 
         ' Any Index at or beyond RowCount takes this branch. With 3 rows and Index 5, it
-        ' rewinds and moves three times, which leaves the cursor past the last row, the same
-        ' place Index = 3 would reach.
+        ' rewinds and moves twice, which leaves the cursor on the last row, the same place
+        ' Index = 3 would reach.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

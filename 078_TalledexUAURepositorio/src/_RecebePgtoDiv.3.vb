@@ -320,7 +320,8 @@ Partial Public MustInherit Class _RecebePgtoDiv
 #Region "Object's Indexer"
 	''' <summary>
 	''' This positions the current row rather than returning it, counting moves from the first row.
-	''' For an Index at or past RowCount, the loop makes RowCount moves and ends past the last row.
+	''' For an Index at or past RowCount, the loop makes RowCount - 1 moves and ends on the last
+	''' row.
 	''' Zero or a negative Index stays on the first row. Otherwise it makes Index moves: Index 3
 	''' makes three moves and lands on the fourth row.
 	''' </summary>
@@ -328,7 +329,7 @@ Partial Public MustInherit Class _RecebePgtoDiv
 	
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

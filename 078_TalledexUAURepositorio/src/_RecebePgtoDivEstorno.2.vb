@@ -492,11 +492,11 @@ Partial Public MustInherit Class _RecebePgtoDivEstorno
     ''' index. An Index of 3 gives three MoveNext calls from the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount advances RowCount times, never more.
+        ' An Index at or beyond RowCount advances RowCount - 1 times, never more.
         If Index >= RowCount Then
             Rewind()
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

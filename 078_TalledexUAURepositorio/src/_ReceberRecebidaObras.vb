@@ -699,7 +699,7 @@ Private _joins As JoinsProxy = Nothing
     ''' <summary>
     ''' Moves the cursor by rewinding and then stepping forward Index times. With 3 rows: Index
     ''' 2 stops on the third row, Index 0 or a negative value stays on the first, and Index 5
-    ''' steps 3 times, which lands past the last row.
+    ''' steps 2 times, which lands on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -707,7 +707,7 @@ Private _joins As JoinsProxy = Nothing
         If (Index >= Me.RowCount) Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -2026,13 +2026,13 @@ Public MustInherit Class _ReceberRecebidaParam
         ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. Index
         ''' 3 on five rows rewinds, then moves three times and lands on the fourth row. Index 0 or
         ''' any negative value stays on the first row. An Index at or beyond RowCount steps once per
-        ''' row, ending past the last row.
+        ''' row after the first, ending on the last row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
             If Index >= MyBase.RowCount Then
                 MyBase.Rewind()
 
-                For i As Integer = 0 To MyBase.RowCount - 1
+                For i As Integer = 0 To MyBase.RowCount - 2
                     MyBase.MoveNext()
                 Next
             Else

@@ -128,12 +128,12 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
     End Function
     
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past the row count rewinds and then steps RowCount times, which
-        ' leaves the cursor beyond the last row rather than on it.
+        ' An index at or past the row count rewinds and then steps RowCount - 1 times,
+        ' which leaves the cursor on the last row.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

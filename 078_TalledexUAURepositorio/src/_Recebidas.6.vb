@@ -146,12 +146,12 @@ Partial Public MustInherit Class _Recebidas
 
 	Public Sub Item(Index As Integer)
 
-		' Index at or past RowCount calls MoveNext RowCount times from the first row, one step
-		' further than the last valid Index reaches. With 5 rows, Index 9 makes 5 calls, while
-		' Index 4 makes 4.
+		' Index at or past RowCount calls MoveNext RowCount - 1 times from the first row, as
+		' far as the last valid Index reaches. With 5 rows, Index 9 makes 4 calls, while Index
+		' 4 makes 4.
 		If Index >= RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 			Exit Sub

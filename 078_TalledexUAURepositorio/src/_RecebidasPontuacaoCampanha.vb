@@ -759,14 +759,14 @@ Partial Public MustInherit Class _RecebidasPontuacaoCampanha
 #End Region
 
     ''' <summary>
-    ''' Positions the cursor on a zero-based row. An Index at or beyond RowCount moves past the last
-    ''' row to EOF. An Index of zero or less stays on the first row. For example, Index 2 rewinds
-    ''' and then moves twice, landing on the third row.
+    ''' Positions the cursor on a zero-based row. An Index at or beyond RowCount moves to the last
+    ''' row. An Index of zero or less stays on the first row. For example, Index 2 rewinds and then
+    ''' moves twice, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -495,11 +495,11 @@ Public MustInherit Class _RecebidasPontuacaoDesconto
     ''' MoveNext calls after Rewind, which lands on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount moves past the last row. With 3 rows and Index 5, Rewind
-        ' plus 3 MoveNext calls leaves the cursor beyond row 3.
+        ' An Index at or past RowCount moves to the last row. With 3 rows and Index 5, Rewind
+        ' plus 2 MoveNext calls leaves the cursor on row 3.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

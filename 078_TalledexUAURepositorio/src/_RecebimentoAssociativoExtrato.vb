@@ -411,14 +411,14 @@ Public MustInherit Class _RecebimentoAssociativoExtrato
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so each call costs up to RowCount
     ''' moves. An Index of zero or less lands on the first row. An Index of RowCount or more steps
-    ''' RowCount times and ends one step past the last row. For example, with RowCount 3, Index 5
-    ''' makes three MoveNext calls, while Index 2 makes two calls and lands on the third row.
+    ''' RowCount - 1 times and ends on the last row. For example, with RowCount 3, Index 5 makes
+    ''' two MoveNext calls, while Index 2 makes two calls and lands on the third row.
     ''' </summary>
     Public Sub Item(Index As Integer)
 
         If Index >= RowCount Then
             Me.Rewind()
-            For c As Integer = 0 To RowCount - 1
+            For c As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

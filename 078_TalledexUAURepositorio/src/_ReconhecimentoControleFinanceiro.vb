@@ -841,14 +841,14 @@ Public MustInherit Class _ReconhecimentoControleFinanceiro
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' Any index at or past the end steps through every row and leaves the cursor after the
-		' last one. With no rows loaded, RowCount is 0, the loop runs zero times and only the
+		' Any index at or past the end steps through every row and leaves the cursor on the
+		' last row. With no rows loaded, RowCount is 0, the loop runs zero times and only the
 		' rewind happens.
 		If Index >= Me.RowCount Then
 				
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				
 				Me.MoveNext()
 			Next

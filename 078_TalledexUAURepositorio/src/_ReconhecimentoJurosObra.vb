@@ -2076,12 +2076,13 @@ Public MustInherit Class _ReconhecimentoJurosObra
     ''' Item(2) makes two MoveNext calls and lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or beyond RowCount steps forward RowCount times from the first row,
-        ' going past the last row. With RowCount 4, Item(10) makes four MoveNext calls.
+        ' An index at or beyond RowCount steps forward RowCount - 1 times from the first
+        ' row, going to the last row. With RowCount 4, Item(10) makes three MoveNext
+        ' calls.
         If Index >= RowCount Then
             Rewind()
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

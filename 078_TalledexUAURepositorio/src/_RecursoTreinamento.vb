@@ -524,14 +524,14 @@ Public MustInherit Class _RecursoTreinamento
 
     ''' <summary>
     ''' Positions the cursor by row index counted from the first row. An index at or past
-    ''' RowCount moves past the last row, and zero or negative stays on the first row. For
+    ''' RowCount moves to the last row, and zero or negative stays on the first row. For
     ''' example, with RowCount 5, Index 2 makes two MoveNext calls and lands on the third row,
-    ''' while Index 9 makes five calls and ends past the last row.
+    ''' while Index 9 makes four calls and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Int32 = 0 To MyBase.RowCount - 1
+            For i As Int32 = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
             Return

@@ -355,17 +355,17 @@ Partial Public MustInherit Class _RegistroControleMaterial
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward. For
 	''' Index 3 it calls MoveNext three times and stops on the fourth row. An Index of RowCount
-	''' or more leaves the cursor past the last row. Zero or a negative Index rewinds to the
-	''' first row.
+	''' or more leaves the cursor on the last row. Zero or a negative Index rewinds to the first
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
            If Index >= RowCount Then
 
                Dim i As Integer
-               ' Starting from the first row, RowCount moves end past the last row; with 5 rows,
-               ' 5 moves.
+               ' Starting from the first row, RowCount - 1 moves end on the last row; with 5
+               ' rows, 4 moves.
                Rewind
-               For i = 0 To RowCount - 1 
+               For i = 0 To RowCount - 2 
                    MoveNext()
                Next
 

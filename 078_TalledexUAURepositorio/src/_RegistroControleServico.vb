@@ -714,8 +714,8 @@ Public MustInherit Class _RegistroControleServico
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index. For example, Index 3 gives three MoveNext
     ''' calls from the first row, landing on the fourth row. An Index of zero or below gives the
-    ''' first row. An Index at or beyond RowCount calls MoveNext RowCount times and leaves the
-    ''' cursor past the last row.
+    ''' first row. An Index at or beyond RowCount calls MoveNext RowCount - 1 times and leaves
+    ''' the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -724,7 +724,7 @@ Public MustInherit Class _RegistroControleServico
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For idx As Integer = 0 To Me.RowCount - 1
+            For idx As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
 

@@ -833,15 +833,15 @@ Public MustInherit Class _RegistroNaoConformidade
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so each call
 	''' costs up to Index moves. Out-of-range values are clamped, never raised. Index 0 or negative
-	''' lands on the first row. An Index at or above RowCount steps RowCount times, which goes past
-	''' the last row. Example with RowCount 5: Index 2 makes two MoveNext calls and lands on the
-	''' third row, while Index 9 makes five.
+	''' lands on the first row. An Index at or above RowCount steps RowCount - 1 times, which goes
+	''' to the last row. Example with RowCount 5: Index 2 makes two MoveNext calls and lands on the
+	''' third row, while Index 9 makes four.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Exit Sub

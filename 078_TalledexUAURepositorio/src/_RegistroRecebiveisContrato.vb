@@ -1408,15 +1408,15 @@ Public MustInherit Class _RegistroRecebiveisContrato
 #Region "Query Counters"
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index. An index at or past RowCount leaves the cursor
-    ''' after the last row (EOF); zero or a negative index leaves it on the first row. With RowCount
-    ''' 3, Index 2 makes two MoveNext calls and lands on the third row, while Index 5 makes three
-    ''' and ends at EOF.
+    ''' on the last row; zero or a negative index leaves it on the first row. With RowCount 3, Index
+    ''' 2 makes two MoveNext calls and lands on the third row, while Index 5 makes two and ends on
+    ''' the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

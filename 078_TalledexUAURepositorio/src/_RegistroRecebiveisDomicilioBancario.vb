@@ -493,14 +493,14 @@ Public MustInherit Class _RegistroRecebiveisDomicilioBancario
 	''' <summary>
 	''' Positions the cursor on the zero-based row Index by rewinding and stepping forward.
 	''' Example: Index 2 means two MoveNext calls, which lands on the third row. Zero or a
-	''' negative value stays on the first row. Index &gt;= RowCount steps RowCount times, which
-	''' ends past the last row.
+	''' negative value stays on the first row. Index &gt;= RowCount steps RowCount - 1 times,
+	''' which ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)	
 		If Index >= MyBase.RowCount Then
 		
 			Rewind()
-			For i As Integer = 0 to MyBase.RowCount - 1
+			For i As Integer = 0 to MyBase.RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -533,9 +533,9 @@ End Function
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            len = Me.RowCount - 1
-            ' When Index is at or past RowCount, the loop makes RowCount moves, which ends one
-            ' past the last row (EOF). For example, RowCount 5 gives 5 moves.
+            len = Me.RowCount - 2
+            ' When Index is at or past RowCount, the loop makes RowCount - 1 moves, which ends
+            ' on the last row. For example, RowCount 5 gives 4 moves.
             For i = 0 To len
                 Me.MoveNext()
             Next

@@ -850,15 +850,15 @@ Public MustInherit Class _RegistroRecebiveisMutuario
 	
 	
 	''' <summary>
-	''' Moves the cursor to row Index, counting from 0. An Index at or above RowCount makes RowCount
-	''' moves from the start and ends past the last row. Zero or a negative value stays on the first
-	''' row. Index 2, for example, rewinds and moves twice.
+	''' Moves the cursor to row Index, counting from 0. An Index at or above RowCount makes
+	''' RowCount - 1 moves from the start and ends on the last row. Zero or a negative value stays
+	''' on the first row. Index 2, for example, rewinds and moves twice.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

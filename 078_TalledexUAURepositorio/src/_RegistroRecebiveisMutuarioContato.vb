@@ -1109,14 +1109,14 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. An Index of 0 or less stays on the first row.
-	''' An Index of RowCount or more steps past the last row. With RowCount 5: Index 2 does two
-	''' MoveNext calls and lands on the third row, while Index 7 does five calls and ends past the
-	''' end.
+	''' An Index of RowCount or more steps to the last row. With RowCount 5: Index 2 does two
+	''' MoveNext calls and lands on the third row, while Index 7 does four calls and ends on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				MoveNext()
 			Next
 			Return

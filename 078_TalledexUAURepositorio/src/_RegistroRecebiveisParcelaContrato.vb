@@ -1052,15 +1052,15 @@ Public MustInherit Class _RegistroRecebiveisParcelaContrato
 
 	''' <summary>
 	''' This positions the cursor by counting MoveNext calls from the first row. Index 3 rewinds and
-	''' steps three times onto the fourth row. Any Index at or above RowCount steps RowCount times
-	''' and leaves the cursor past the last row. Zero or a negative Index leaves it on the first
+	''' steps three times onto the fourth row. Any Index at or above RowCount steps RowCount - 1
+	''' times and leaves the cursor on the last row. Zero or a negative Index leaves it on the first
 	''' row. Each call costs Index steps, so walking all rows with it costs quadratic time.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		IF Index >= Me.RowCount then 
 			Me.Rewind()
-			For i As Integer = 0 to Me.RowCount - 1
+			For i As Integer = 0 to Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

@@ -540,7 +540,7 @@ Public MustInherit Class _RegistroRecebiveisQuadraTorre
         ' RowCount - 1.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else If Index <= 0 Then

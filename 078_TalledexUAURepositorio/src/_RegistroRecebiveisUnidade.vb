@@ -1371,8 +1371,8 @@ Public MustInherit Class _RegistroRecebiveisUnidade
     ''' <summary>
     ''' Moves to the zero-based row Index by rewinding and stepping forward. For example, Index
     ''' 3 means Rewind followed by three MoveNext calls, landing on the fourth row. An Index of
-    ''' 0 or less lands on the first row. An Index of RowCount or more steps RowCount times and
-    ''' ends past the last row.
+    ''' 0 or less lands on the first row. An Index of RowCount or more steps RowCount - 1 times
+    ''' and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
@@ -1380,7 +1380,7 @@ Public MustInherit Class _RegistroRecebiveisUnidade
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -965,8 +965,8 @@ Partial Public MustInherit Class _RegistroRecebiveisVinculoContratoMutuario
 	''' <summary>
 	''' Positions the cursor by stepping forward from the first row. An Index of 0 or below leaves
 	''' it on the first row. An Index of 2 rewinds and makes two MoveNext calls, landing on the
-	''' third row. An Index at or beyond RowCount makes RowCount moves, which leaves the cursor past
-	''' the last row. The cost grows with Index because there is no direct jump.
+	''' third row. An Index at or beyond RowCount makes RowCount - 1 moves, which leaves the cursor
+	''' on the last row. The cost grows with Index because there is no direct jump.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -974,7 +974,7 @@ Partial Public MustInherit Class _RegistroRecebiveisVinculoContratoMutuario
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

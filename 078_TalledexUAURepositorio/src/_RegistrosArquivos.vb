@@ -389,8 +389,8 @@ Protected Overrides Function GetPrimaryKeyFields() As String()
     
     ''' <summary>
     ''' This positions the cursor by zero-based index. Index 0 or less lands on the first row.
-    ''' Index RowCount or more moves RowCount times and ends at EOF. For example, Index 2
-    ''' rewinds and moves twice, landing on the third row.
+    ''' Index RowCount or more moves RowCount - 1 times and ends on the last row. For example,
+    ''' Index 2 rewinds and moves twice, landing on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -400,9 +400,9 @@ If Index >= Me.RowCount then
 
 Rewind()
 
-' Moving exactly RowCount times from the first row leaves the cursor past the last
-' row.
-For i = 0 To Me.RowCount - 1
+' Moving exactly RowCount - 1 times from the first row leaves the cursor on the
+' last row.
+For i = 0 To Me.RowCount - 2
 	Me.MoveNext()
 Next i
 Return

@@ -1288,7 +1288,7 @@ Public MustInherit Class _RegrasInadimplencia
 	''' This positions the cursor by a zero-based index, starting again from the rewound
 	''' position each time. For example, with three rows, Index 2 makes two MoveNext calls and
 	''' lands on the third row. Index 0 or any negative value stays on the rewound position. Any
-	''' Index greater than or equal to RowCount makes RowCount MoveNext calls.
+	''' Index greater than or equal to RowCount makes RowCount - 1 MoveNext calls.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
@@ -1296,7 +1296,7 @@ Public MustInherit Class _RegrasInadimplencia
 			MyBase.Rewind()
 			Dim c As Int32
 
-			For c = 0 To MyBase.RowCount - 1
+			For c = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next c
 			Return

@@ -448,14 +448,14 @@ Public MustInherit Class _RegrasInadimplenciaConfig
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward, so the cost
 	''' grows with Index. For example, Item(3) rewinds and calls MoveNext three times to reach the
-	''' fourth row. An Index at or above RowCount steps past the last row, and zero or a negative
+	''' fourth row. An Index at or above RowCount steps to the last row, and zero or a negative
 	''' value stays on the first row.
 	''' </summary>
 	Public Shadows Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Dim i As Integer
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

@@ -969,17 +969,17 @@ Public MustInherit Class _RegrasSenhaUAU
     ''' <summary>
     ''' Positions the cursor on a zero-based row index by rewinding and stepping forward. An
     ''' Index of zero or below stays on the first row. An Index at or past RowCount steps
-    ''' RowCount times, which leaves the cursor after the last row. For example, with 5 rows,
-    ''' Item(2) calls MoveNext twice and lands on the third row, and Item(7) calls it five times
-    ''' and ends past the end.
+    ''' RowCount - 1 times, which leaves the cursor on the last row. For example, with 5 rows,
+    ''' Item(2) calls MoveNext twice and lands on the third row, and Item(7) calls it four times
+    ''' and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
 
             MyBase.Rewind()
-            ' One MoveNext per row, starting from the first, so the cursor ends beyond the
-            ' last row rather than on it.
-            For i As Integer = 0 To MyBase.RowCount - 1
+            ' One MoveNext per row, starting from the first, so the cursor ends on the
+            ' last row.
+            For i As Integer = 0 To MyBase.RowCount - 2
 
                 MyBase.MoveNext()
             Next

@@ -479,7 +479,7 @@ Public MustInherit Class _Reintegracao
 
 	''' <summary>
 	''' Index is zero-based and clamped. Zero or below rewinds to the first row. Index at or
-	''' beyond RowCount calls MoveNext RowCount times, which leaves the cursor past the last
+	''' beyond RowCount calls MoveNext RowCount - 1 times, which leaves the cursor on the last
 	''' row. Example: with RowCount = 3, Item(1) rewinds and moves once, landing on the second
 	''' row.
 	''' </summary>
@@ -489,7 +489,7 @@ Public MustInherit Class _Reintegracao
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
         
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
         

@@ -412,14 +412,14 @@ Public MustInherit Class _RelAdmObraProc
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index 0 or
     ''' less gives the first row. Index 2 gives two MoveNext calls, which lands on the third row.
-    ''' Index equal to or above RowCount moves RowCount times from the start and ends past the last
-    ''' row.
+    ''' Index equal to or above RowCount moves RowCount - 1 times from the start and ends on the
+    ''' last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -902,12 +902,12 @@ Public MustInherit Class _RelAdmObraProcVinc
 
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or past RowCount moves past the last row and leaves the view at EOF. For
-		' example, RowCount 3 with Index 5 makes three MoveNext calls from the first row. With
-		' no rows, any Index only rewinds.
+		' An Index at or past RowCount moves to the last row. For example, RowCount 3 with
+		' Index 5 makes two MoveNext calls from the first row. With no rows, any Index only
+		' rewinds.
 		If(Index >= MyBase.RowCount)Then
 			MyBase.Rewind()
-			For i as Integer = 0 To MyBase.RowCount - 1
+			For i as Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

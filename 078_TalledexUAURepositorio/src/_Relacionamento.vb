@@ -360,7 +360,7 @@ End Function
 
         ''' <summary>
         ''' Positions the cursor by rewinding and stepping forward, so Index is zero-based. With
-        ''' RowCount 5, Index 2 lands on the third row. Index 7 steps forward 5 times, past the last
+        ''' RowCount 5, Index 2 lands on the third row. Index 7 steps forward 4 times, to the last
         ''' row. Index 0 or any negative value stays on the first row.
         ''' </summary>
         Public Sub Item(ByVal Index As Integer)
@@ -368,7 +368,7 @@ End Function
             If Index >= MyBase.RowCount() Then
                 MyBase.Rewind()
 
-                For i As Integer = 0 To (MyBase.RowCount()-1)
+                For i As Integer = 0 To (MyBase.RowCount()-2)
                     MyBase.MoveNext()
                 Next
             Else

@@ -2118,12 +2118,12 @@ End Function
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 		Dim i As Int32
-		' An Index at or beyond RowCount takes RowCount steps from the first row, which ends one
-		' step past the last row. With 5 rows, Index 7 ends after five MoveNext calls.
+		' An Index at or beyond RowCount takes RowCount - 1 steps from the first row, which ends
+		' on the last row. With 5 rows, Index 7 ends after four MoveNext calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount -1
+			For i = 0 To Me.RowCount -2
 				Me.MoveNext()
 			Next
 

@@ -490,11 +490,11 @@ Public MustInherit Class _RelatorioConfig
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 
-		' An index at or past RowCount moves RowCount times from the first row, which leaves
-		' the cursor one step past the last row.
+		' An index at or past RowCount moves RowCount - 1 times from the first row, which
+		' leaves the cursor on the last row.
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()
 			Next
 		Else

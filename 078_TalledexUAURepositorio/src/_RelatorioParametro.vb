@@ -1141,12 +1141,12 @@ Public MustInherit Class _RelatorioParametro
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount rewinds and then moves RowCount times, which leaves the
-        ' cursor after the last row. For example, with 5 rows and Index 7 there are five
+        ' An index at or past RowCount rewinds and then moves RowCount - 1 times, which leaves
+        ' the cursor on the last row. For example, with 5 rows and Index 7 there are four
         ' MoveNext calls from the first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

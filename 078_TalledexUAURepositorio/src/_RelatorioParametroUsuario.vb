@@ -456,16 +456,15 @@ Public MustInherit Class _RelatorioParametroUsuario
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With
-    ''' RowCount 5, Item(2) steps twice and lands on the third row. Item(7) steps five times and
-    ''' ends past the last row, so EOF is true. Zero or a negative Index leaves the cursor on
-    ''' the first row. Each call costs up to RowCount moves, because it always restarts from the
-    ''' top.
+    ''' RowCount 5, Item(2) steps twice and lands on the third row. Item(7) steps four times and
+    ''' ends on the last row. Zero or a negative Index leaves the cursor on the first row. Each
+    ''' call costs up to RowCount moves, because it always restarts from the top.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         Dim cont As Int32
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For cont = 0 To MyBase.RowCount - 1
+            For cont = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -976,13 +976,13 @@ Inherits SqlClientEntity
     ''' <summary>
     ''' This positions the cursor by counting MoveNext calls from the first row. With RowCount = 3,
     ''' Index = 2 lands on the third row, Index &lt;= 0 lands on the first row, and Index = 5 moves
-    ''' past the last row to EOF.
+    ''' to the last row.
     ''' </summary>
     Public Sub Item(Index as Integer)
-        ' Any index at or past RowCount ends at EOF, not on the last row.
+        ' Any index at or past RowCount ends on the last row.
         If Index >= Me.RowCount then
             Me.Rewind()
-            For i as Integer = 0 to Me.RowCount - 1
+            For i as Integer = 0 to Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -969,7 +969,7 @@ Public MustInherit Class _RemessaTerceirizadaEmpObr
 		If Index >= Me.RowCount Then
 			'' Restart from beggining
 			Me.Rewind()
-			For delta = 0 To Me.RowCount - 1
+			For delta = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

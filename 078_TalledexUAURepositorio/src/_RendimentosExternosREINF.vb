@@ -669,8 +669,8 @@ Partial Public MustInherit Class _RendimentosExternosREINF
 	''' <summary>
 	''' Positions the cursor by rewinding and then stepping forward, so the cost grows with Index.
 	''' Index 0 or below stays on the first row, and Index 3 makes three MoveNext calls and lands on
-	''' the fourth row. An Index at or beyond RowCount makes RowCount calls, which leaves the cursor
-	''' after the last row.
+	''' the fourth row. An Index at or beyond RowCount makes RowCount - 1 calls, which leaves the
+	''' cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -678,7 +678,7 @@ Partial Public MustInherit Class _RendimentosExternosREINF
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -2540,12 +2540,12 @@ Public MustInherit Class _RequisicaoCompra
   ''' </summary>
   Public Sub Item(Index As Integer)
 
-    ' Any index at or past the end leaves the cursor after the last row. With RowCount 5 and
-    ' Index 7, Rewind plus five MoveNext calls lands past the fifth row. With no rows, Index 0
+    ' Any index at or past the end leaves the cursor on the last row. With RowCount 5 and
+    ' Index 7, Rewind plus four MoveNext calls lands on the fifth row. With no rows, Index 0
     ' also takes this branch; the loop body never runs, so only Rewind happens.
     If (Index >= Me.RowCount) Then
       Me.Rewind()
-      For i As Integer = 0 To Me.RowCount - 1
+      For i As Integer = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
 

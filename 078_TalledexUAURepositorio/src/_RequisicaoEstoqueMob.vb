@@ -1783,13 +1783,13 @@ Public MustInherit Class _RequisicaoEstoqueMob
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An index at or past RowCount steps past every row and leaves the cursor after the last
-		' one. With 5 rows, Index 7 makes 5 MoveNext calls.
+		' An index at or past RowCount steps to the last row and leaves the cursor there. With 5
+		' rows, Index 7 makes 4 MoveNext calls.
 		If Index >= Me.RowCount Then
 
 			Me.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		

@@ -500,15 +500,15 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
     ''' <summary>
     ''' Positions the cursor by stepping from the first row, so the cost grows with Index. Any Index
-    ''' of RowCount or more moves RowCount times and leaves the cursor past the last row. Zero or a
-    ''' negative Index stays on the first row. Example: with RowCount = 3, Index 2 rewinds and moves
-    ''' twice, landing on the third row; Index 5 moves three times and ends past the end.
+    ''' of RowCount or more moves RowCount - 1 times and leaves the cursor on the last row. Zero or
+    ''' a negative Index stays on the first row. Example: with RowCount = 3, Index 2 rewinds and
+    ''' moves twice, landing on the third row; Index 5 moves twice and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim j As Integer
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For j = 0 To MyBase.RowCount - 1
+            For j = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -368,12 +368,12 @@ Public MustInherit Class _RequisicaoProjecao
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' If Index is at or beyond RowCount, the cursor moves forward RowCount times from the
-        ' rewound position, instead of raising an error.
+        ' If Index is at or beyond RowCount, the cursor moves forward RowCount - 1 times from
+        ' the rewound position, instead of raising an error.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
             Exit Sub

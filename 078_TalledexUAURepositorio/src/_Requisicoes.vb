@@ -1385,12 +1385,12 @@ Public MustInherit Class _Requisicoes
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-			' Any Index at or past RowCount leaves the cursor after the last row, at EOF, not on
-			' the last row. On an empty recordset, Index 0 takes this branch, and the loop runs
-			' from 0 to -1, so it never moves.
+			' Any Index at or past RowCount leaves the cursor on the last row. On an empty
+			' recordset, Index 0 takes this branch, and the loop runs from 0 to -2, so it never
+			' moves.
 			If (Index >= Me.RowCount) Then
 			    MyBase.Rewind()
-			    For i = 0 To MyBase.RowCount -1 
+			    For i = 0 To MyBase.RowCount -2 
 			        MyBase.MoveNext()
 			    Next
 			ElseIf Index <= 0 Then

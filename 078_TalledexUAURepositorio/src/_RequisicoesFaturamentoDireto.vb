@@ -509,21 +509,20 @@ Public MustInherit Class _RequisicoesFaturamentoDireto
     End Function   
 
     ''' <summary>
-    ''' Positions the cursor on a zero-based row. Any index at or past RowCount walks past the last
-    ''' row so EOF becomes true. Any index of 0 or less stays on the first row. For example, Index 2
-    ''' with 5 rows rewinds and moves twice, landing on the third row.
+    ''' Positions the cursor on a zero-based row. Any index at or past RowCount walks to the last
+    ''' row. Any index of 0 or less stays on the first row. For example, Index 2 with 5 rows rewinds
+    ''' and moves twice, landing on the third row.
     ''' </summary>
     Public Sub Item(Index AS Integer)
         
             Dim I AS Integer
-            'Torna Eof True se o index for maior que o total de linhas
+            'Posiciona na última linha se o index for maior ou igual ao total de linhas
             If index >= Me.RowCount Then
 
                 Me.Rewind()
             
-                ' Moving RowCount times from the first row ends one step past the last row, which
-                ' is what sets EOF.
-                For I= 0 To Me.RowCount- 1
+                ' Moving RowCount - 1 times from the first row ends on the last row.
+                For I= 0 To Me.RowCount- 2
                     Me.MoveNext()
                 Next
             

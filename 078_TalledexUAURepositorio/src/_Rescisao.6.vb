@@ -138,11 +138,11 @@ Partial Public MustInherit Class _Rescisao
     ''' cursor was.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-    	' An index at or past the end moves past the last row. For example, with RowCount 3 and
-    	' Index 5, MoveNext runs 3 times and the cursor ends beyond the third row.
+    	' An index at or past the end moves to the last row. For example, with RowCount 3 and
+    	' Index 5, MoveNext runs 2 times and the cursor ends on the third row.
     	If Index >= Me.RowCount Then
 			Me.Rewind()
-			For x as Integer = 0 To Me.RowCount - 1
+			For x as Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -2693,18 +2693,18 @@ Public MustInherit Class _Reserva
 
 	''' <summary>
 	''' Positions the cursor on the row at a zero-based Index, always starting from the first
-	''' row. An Index at or above RowCount moves past the last row, and an Index at or below
+	''' row. An Index at or above RowCount moves to the last row, and an Index at or below
 	''' zero leaves the cursor on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' Out of range on the high side: the cursor steps RowCount times from the start and
-		' ends past the last row. Example: with RowCount 5 and Index 7, there are 5 MoveNext
-		' calls.
+		' Out of range on the high side: the cursor steps RowCount - 1 times from the start
+		' and ends on the last row. Example: with RowCount 5 and Index 7, there are 4
+		' MoveNext calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim z As Integer
-			For z = 0 To Me.RowCount - 1
+			For z = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Return

@@ -1063,14 +1063,14 @@ End Class
 ''' <summary>
 ''' This positions the cursor by walking from the first row, so the cost grows with Index. With
 ''' RowCount 3, Index 2 rewinds and moves twice, to the third row. An Index of 3 or more moves
-''' three times, which leaves the cursor past the last row (EOF). Zero or a negative value
-''' leaves it on the first row.
+''' twice, which leaves the cursor on the last row. Zero or a negative value leaves it on the
+''' first row.
 ''' </summary>
 Public Sub Item(ByVal Index As Integer)
     If Index >= Me.RowCount Then
         Me.Rewind()
         Dim i As Integer
-        For i = 0 To (Me.RowCount - 1)
+        For i = 0 To (Me.RowCount - 2)
             Me.MoveNext()
         Next
     Else

@@ -226,7 +226,7 @@ Public MustInherit Class _Respostas
         'carregados movemos para o final
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I As Integer = 0 To MyBase.RowCount - 1
+            For I As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

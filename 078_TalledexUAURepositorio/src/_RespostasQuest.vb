@@ -1523,17 +1523,17 @@ Public MustInherit Class _RespostasQuest
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so each call costs Index moves from
-    ''' the first row. An Index of RowCount or more moves past the last row. For example, with 3
-    ''' rows Item(7) makes three moves and ends after the last row. Zero or a negative Index stays
-    ''' on the first row. Item(2) makes two moves and lands on the third row.
+    ''' the first row. An Index of RowCount or more moves to the last row. For example, with 3 rows
+    ''' Item(7) makes two moves and ends on the last row. Zero or a negative Index stays on the
+    ''' first row. Item(2) makes two moves and lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' This call makes RowCount moves from the first row, which leaves the cursor past the end
-        ' rather than on the last row.
+        ' This call makes RowCount - 1 moves from the first row, which leaves the cursor on the
+        ' last row.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -468,12 +468,12 @@ Public MustInherit Class _RevisaoGeral
 
 	Public Sub Item(ByVal Index as integer)
 
-		' An index at or past RowCount moves RowCount times from the first row. That is one
-		' step past the last row, so the cursor ends beyond the data instead of raising an
+		' An index at or past RowCount moves RowCount - 1 times from the first row. That
+		' reaches the last row, so the cursor ends on the last row instead of raising an
 		' error.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For intIndex = 0 to Me.RowCount -1
+			For intIndex = 0 to Me.RowCount -2
 				Me.MoveNext()
 			Next
 		Else

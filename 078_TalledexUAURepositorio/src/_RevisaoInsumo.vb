@@ -454,11 +454,11 @@ Public MustInherit Class _RevisaoInsumo
         Public Sub Item(ByVal Index As Integer)
             Dim i As Integer
 
-            ' An index at or past the end moves RowCount times from the first row, ending one past
-            ' the last row. For example, RowCount 5 and Index 7 give 5 moves.
+            ' An index at or past the end moves RowCount - 1 times from the first row, ending on
+            ' the last row. For example, RowCount 5 and Index 7 give 4 moves.
             If Index >= Me.RowCount Then
                 Me.Rewind()
-                For i = 0 To Me.RowCount - 1
+                For i = 0 To Me.RowCount - 2
                     Me.MoveNext()
                 Next i
                 Exit Sub

@@ -543,9 +543,9 @@ Public MustInherit Class _RevisaoPatrimonio
     ''' <summary>
     ''' Positions the current row by counting steps from the start. Index 0 or any negative
     ''' value stays on the first row. Values from 1 to RowCount - 1 take that many MoveNext
-    ''' calls, so Index 3 lands on the fourth row. An Index at or above RowCount takes RowCount
-    ''' steps whatever its value, which is one past the last row. Each call restarts from
-    ''' Rewind, so the cost grows with Index.
+    ''' calls, so Index 3 lands on the fourth row. An Index at or above RowCount takes
+    ''' RowCount - 1 steps whatever its value, which reaches the last row. Each call restarts
+    ''' from Rewind, so the cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
@@ -553,7 +553,7 @@ Public MustInherit Class _RevisaoPatrimonio
         ' takes it for any Index of 0 or more, and the loop runs no MoveNext.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

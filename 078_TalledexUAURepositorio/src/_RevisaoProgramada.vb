@@ -1232,13 +1232,13 @@ Public MustInherit Class _RevisaoProgramada
 	Public Sub Item(Index as Integer)
 	
 				' Positions the cursor by zero-based index. An index at or past RowCount moves
-				' RowCount times, which is one step past the highest index. Zero or a negative
-				' index only rewinds. With RowCount 5, Index 7 gives five MoveNext calls.
+				' RowCount - 1 times, which reaches the last row. Zero or a negative index
+				' only rewinds. With RowCount 5, Index 7 gives four MoveNext calls.
 				If Index >= 	Me.RowCount  THEN	
 					'Após o rewind, estou no arquivo vazio
 					Rewind()
 					'Estou no 1o. registro válido
-					For i As Integer = 0 To (Me.RowCount - 1)
+					For i As Integer = 0 To (Me.RowCount - 2)
 						MoveNext()
 					Next
 				ELSEIF  Index <= 0   THEN

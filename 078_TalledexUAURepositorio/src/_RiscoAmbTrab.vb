@@ -471,14 +471,14 @@ Public MustInherit Class _RiscoAmbTrab
 
 	''' <summary>
 	''' Positions the cursor by stepping forward from the first row. With RowCount 5, Index 2
-	''' does Rewind and two MoveNext calls, landing on the third row. Index 5 or more does five
-	''' MoveNext calls and ends one past the last row. Index 0 or below stays on the first row.
+	''' does Rewind and two MoveNext calls, landing on the third row. Index 5 or more does four
+	''' MoveNext calls and ends on the last row. Index 0 or below stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For I As Integer = 0 To MyBase.RowCount - 1
+			For I As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

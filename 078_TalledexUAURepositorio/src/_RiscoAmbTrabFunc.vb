@@ -728,13 +728,13 @@ Public MustInherit Class _RiscoAmbTrabFunc
 	''' <summary>
 	''' Places the cursor on the zero-based row Index by rewinding and stepping forward, so each
 	''' call costs up to RowCount moves. Index 2 gives Rewind plus two MoveNext calls and lands on
-	''' the third row. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps past the
+	''' the third row. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps to the
 	''' last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

@@ -1293,11 +1293,11 @@ Public MustInherit Class _RiscoAmbienteTrabalho
     Public Overloads Sub Item(ByVal Index As Integer)
         Dim I As Int32
 
-        ' An index at or beyond RowCount moves RowCount times from the first row, which leaves
-        ' the cursor past the last row. With three rows, Index 5 makes three moves.
+        ' An index at or beyond RowCount moves RowCount - 1 times from the first row, which
+        ' leaves the cursor on the last row. With three rows, Index 5 makes two moves.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For I = 0 To MyBase.RowCount()-1
+            For I = 0 To MyBase.RowCount()-2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -757,10 +757,10 @@ Public ReadOnly Property Aggregate() As AggregateClause
    Public Sub Item(ByVal Index As Integer)
 
        ' Any Index at or beyond RowCount behaves like Index = RowCount. With 5 rows, both Index 5
-       ' and Index 7 run five MoveNext calls from the first row.
+       ' and Index 7 run four MoveNext calls from the first row.
        If Index >= RowCount Then
          Rewind()
-         For i As Integer = 0 To RowCount -1
+         For i As Integer = 0 To RowCount -2
            MoveNext()
          Next
 

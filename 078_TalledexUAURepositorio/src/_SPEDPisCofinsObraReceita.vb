@@ -281,11 +281,11 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' Any index at or past RowCount leaves the cursor after the last row (EOF). For example,
-        ' RowCount 3 and Index 7 gives three MoveNext calls.
+        ' Any index at or past RowCount leaves the cursor on the last row. For example, RowCount
+        ' 3 and Index 7 gives two MoveNext calls.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For indice As Integer = 0 To MyBase.RowCount - 1
+            For indice As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -611,14 +611,14 @@ cmd.Parameters.Append(Parameters.NumCspc_spcp)
 
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. If
-    ''' Index is at or past RowCount, the cursor steps over every row and ends past the last
-    ''' one: with RowCount 3 and Index 5, it makes three moves. An Index of 0 or below stays on
-    ''' the first row. Index 2 lands on the third row.
+    ''' Index is at or past RowCount, the cursor steps over every row and ends on the last row:
+    ''' with RowCount 3 and Index 5, it makes two moves. An Index of 0 or below stays on the
+    ''' first row. Index 2 lands on the third row.
     ''' </summary>
     Sub Item(ByVal Index As Integer)            
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

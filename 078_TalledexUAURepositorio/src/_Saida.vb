@@ -2089,16 +2089,16 @@ Public MustInherit Class _Saida
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
     ''' Index of 0 or less lands on the first row. An Index of 3 takes three MoveNext calls from the
-    ''' first row and reaches the fourth row. An Index at or past RowCount takes RowCount steps from
-    ''' the first row. With RowCount 0 and Index 0 or more, the first branch runs, and the loop from
-    ''' 0 to -1 never executes.
+    ''' first row and reaches the fourth row. An Index at or past RowCount takes RowCount - 1 steps
+    ''' from the first row. With RowCount 0 and Index 0 or more, the first branch runs, and the loop
+    ''' from 0 to -2 never executes.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
         Dim i As integer
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 to Me.RowCount - 1
+            For i = 0 to Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1185,8 +1185,8 @@ Public MustInherit Class _SaidaRequisicaoEstoqueMob
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Index 3
     ''' makes three MoveNext calls and lands on the fourth row. An Index of zero or below lands
-    ''' on the first row. An Index at or beyond RowCount steps RowCount times and ends past the
-    ''' last row.
+    ''' on the first row. An Index at or beyond RowCount steps RowCount - 1 times and ends on
+    ''' the last row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
@@ -1196,7 +1196,7 @@ Public MustInherit Class _SaidaRequisicaoEstoqueMob
 
             Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
 

@@ -864,13 +864,13 @@ Public MustInherit Class _SalarioFunc
 	''' <summary>
 	''' Positions the cursor by zero-based index from the first row. For example, Index 3 does four
 	''' steps: Rewind, then three MoveNext calls, which lands on the fourth row. An Index of 0 or
-	''' below goes to the first row. An Index of RowCount or above steps past the last row.
+	''' below goes to the first row. An Index of RowCount or above steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= RowCount Then
 			Rewind()
-			For RecNo As Integer = 0 To (RowCount - 1)
+			For RecNo As Integer = 0 To (RowCount - 2)
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1006,9 +1006,9 @@ Public MustInherit Class _SecuritizacaoCAP
 	Public Sub Item(ByVal Index As Integer)
 	   If (Index >= Me.RowCount) Then
 	      Me.Rewind()
-	      ' An Index equal to or above RowCount moves RowCount times, which ends past the last
-	      ' row. With five rows, Index 7 makes five moves.
-	      For i As Integer = 0 To RowCount -1
+	      ' An Index equal to or above RowCount moves RowCount - 1 times, which ends on the
+	      ' last row. With five rows, Index 7 makes four moves.
+	      For i As Integer = 0 To RowCount -2
 	         Me.MoveNext()
 	      Next
 	   Else

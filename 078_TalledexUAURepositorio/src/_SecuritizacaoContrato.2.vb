@@ -212,10 +212,10 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 	''' MoveNext per step. For example, Index 3 means Rewind then three MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
-		' An index of RowCount or more steps forward RowCount times, passing the last row.
+		' An index of RowCount or more steps forward RowCount - 1 times, reaching the last row.
 		If Index >= RowCount Then
 			Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

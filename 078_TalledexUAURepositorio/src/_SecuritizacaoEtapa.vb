@@ -515,13 +515,13 @@ Public MustInherit Class _SecuritizacaoEtapa
 	''' <summary>
 	''' Zero-based cursor positioning that always walks forward from the first row. For example,
 	''' Index 2 on five rows rewinds and calls MoveNext twice, landing on the third row. Zero or a
-	''' negative index only rewinds. An index of RowCount or more moves RowCount times. Each call
-	''' starts over from the first row, so its cost grows with the index.
+	''' negative index only rewinds. An index of RowCount or more moves RowCount - 1 times. Each
+	''' call starts over from the first row, so its cost grows with the index.
 	''' </summary>
 	Public Sub Item(Index as Integer)
 		If Index >= RowCount Then 
 			Rewind
-			For _i As Integer = 0 To RowCount -1
+			For _i As Integer = 0 To RowCount -2
 				MoveNext
 			Next
 		ElseIf Index <= 0 Then  		

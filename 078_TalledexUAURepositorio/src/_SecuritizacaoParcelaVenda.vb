@@ -569,12 +569,12 @@ Public MustInherit Class _SecuritizacaoParcelaVenda
 	
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or past RowCount rewinds and then moves RowCount times, ending one step
-		' past the last row. For example, with RowCount 3 and Index 5 there are three moves. A
-		' zero or negative Index stays on the first row.
+		' An Index at or past RowCount rewinds and then moves RowCount - 1 times, ending on
+		' the last row. For example, with RowCount 3 and Index 5 there are two moves. A zero
+		' or negative Index stays on the first row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -462,7 +462,7 @@ Public MustInherit Class _SequenciaParcelaProcesso
 
 			' Move to the last one
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -441,12 +441,12 @@ Partial Public MustInherit Class _SeriesValidasNF
     ''' <summary>
     ''' Positions the cursor by zero-based index, counting from the first row. An index of 0 or
     ''' less stays on the first row. Index 2 moves forward twice, to the third row. An index of
-    ''' RowCount or more moves forward RowCount times, past the last row.
+    ''' RowCount or more moves forward RowCount - 1 times, to the last row.
     ''' </summary>
     Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -721,11 +721,11 @@ Public MustInherit Class _ServItemManut
 
         	Dim i as Integer
 
-        	' An index at or past RowCount leaves the cursor one step beyond the last row, not on
-        	' it. For example, with 3 rows and index 5, the cursor rewinds and then moves 3 times.
+        	' An index at or past RowCount leaves the cursor on the last row. For example, with 3
+        	' rows and index 5, the cursor rewinds and then moves 2 times.
         	If Index >= Me.RowCount then
             	Me.Rewind
-            	for i = 0 to Me.RowCount -1
+            	for i = 0 to Me.RowCount -2
                 	Me.MoveNext
             	Next
             	Exit sub

@@ -847,11 +847,11 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
   ''' or any negative value stays on the first row.
   ''' </summary>
   Public Sub Item(ByVal Index As Integer)
-    ' An index at or past RowCount moves forward RowCount times from the start, stepping past
-    ' every row. For example, with RowCount 3 and Index 5 it calls MoveNext three times.
+    ' An index at or past RowCount moves forward RowCount - 1 times from the start, stepping
+    ' to the last row. For example, with RowCount 3 and Index 5 it calls MoveNext twice.
     If Index >= Me.RowCount Then
       Me.Rewind()
-      For i As Integer = 0 To Me.RowCount - 1
+      For i As Integer = 0 To Me.RowCount - 2
         Me.MoveNext()
       Next
       Return

@@ -588,15 +588,15 @@ Public MustInherit Class _ServicosTipologiaProducao
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and then stepping forward. An Index of 0
     ''' or below stays at the rewound position. Index 2 takes two steps, landing on the third row.
-    ''' An Index at or above RowCount takes one step per row: with RowCount 3 and Index 5 it steps
-    ''' three times.
+    ''' An Index at or above RowCount takes one step per row after the first: with RowCount 3 and
+    ''' Index 5 it steps twice.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
         Dim i As Int32
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

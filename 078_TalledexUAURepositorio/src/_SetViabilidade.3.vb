@@ -201,10 +201,10 @@ Partial Public MustInherit Class _SetViabilidade
 
         ' Check boundaries
         If Index >= Me.RowCount Then
-            ' An out-of-range Index does not throw. The cursor is moved RowCount steps from the
-            ' first row, one step beyond the last row.
+            ' An out-of-range Index does not throw. The cursor is moved RowCount - 1 steps from
+            ' the first row, to the last row.
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

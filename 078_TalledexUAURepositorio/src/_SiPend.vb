@@ -983,11 +983,11 @@ Public MustInherit Class _SiPend
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
-		' An Index at or beyond RowCount steps RowCount times, which leaves the cursor past
-		' the last row rather than on it.
+		' An Index at or beyond RowCount steps RowCount - 1 times, which leaves the cursor
+		' on the last row.
 		If Index >= Me.RowCount() Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount()-1
+			For i As Integer = 0 To Me.RowCount()-2
 				Me.MoveNext()
 			Next
 		Else

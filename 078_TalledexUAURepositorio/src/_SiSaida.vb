@@ -703,16 +703,16 @@ Public MustInherit Class _SiSaida
     ''' <summary>
     ''' Positions the recordset by zero-based index, always counting forward from the first row.
     ''' With RowCount = 5: Index 2 leaves the cursor on the third row, Index 0 or a negative index
-    ''' leaves it on the first, and Index 5 or more advances past the last row.
+    ''' leaves it on the first, and Index 5 or more advances to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Int32)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            ' Moving RowCount times from the first row goes one step beyond the last row, so an
-            ' index that is too large ends at EOF rather than on the last record.
-            For i as Integer = 0 To MyBase.RowCount - 1
+            ' Moving RowCount - 1 times from the first row goes to the last row, so an index
+            ' that is too large ends on the last record.
+            For i as Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next i
         ElseIf Index <= 0 Then

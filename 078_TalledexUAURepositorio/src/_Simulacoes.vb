@@ -1668,9 +1668,9 @@ Public MustInherit Class _Simulacoes
 
 	''' <summary>
 	''' Positions the view on row Index, counting from 0. Index 0 or less stays on the first row.
-	''' Index at or beyond RowCount steps RowCount times from the first row, which leaves the cursor
-	''' after the last row. Example: with 5 rows, Item(2) rewinds and calls MoveNext twice, landing
-	''' on the third row, while Item(7) calls it 5 times.
+	''' Index at or beyond RowCount steps RowCount - 1 times from the first row, which leaves the
+	''' cursor on the last row. Example: with 5 rows, Item(2) rewinds and calls MoveNext twice,
+	''' landing on the third row, while Item(7) calls it 4 times.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		
@@ -1679,7 +1679,7 @@ Public MustInherit Class _Simulacoes
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 			
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
             	MyBase.MoveNext()
         	Next
         	

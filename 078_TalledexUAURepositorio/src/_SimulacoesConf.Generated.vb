@@ -819,14 +819,14 @@ Public MustInherit Class _SimulacoesConf
 
 	''' <summary>
 	''' Positions the cursor by rewinding and then calling MoveNext Index times. An Index at or past
-	''' RowCount calls MoveNext once per row, and zero or a negative Index only rewinds. With
-	''' RowCount 5, Item(2) makes two moves and Item(9) makes five.
+	''' RowCount calls MoveNext once per row after the first, and zero or a negative Index only
+	''' rewinds. With RowCount 5, Item(2) makes two moves and Item(9) makes four.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
             Return

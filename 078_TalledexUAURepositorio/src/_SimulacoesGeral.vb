@@ -294,13 +294,13 @@ Public MustInherit Class _SimulacoesGeral
 	''' <summary>
 	''' The position is reached by rewinding and stepping forward Index times, so Index 3 lands on
 	''' the fourth row. Index 0 or below stays on the first row. An Index of RowCount or more steps
-	''' past all rows instead of throwing.
+	''' to the last row instead of throwing.
 	''' </summary>
 	Public Sub Item (ByVal Index As Int32)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

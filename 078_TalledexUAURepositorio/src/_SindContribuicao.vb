@@ -452,11 +452,11 @@ Partial Public MustInherit Class _SindContribuicao
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or beyond RowCount steps RowCount times from the first row, so the
-        ' cursor ends past the last row instead of on it.
+        ' An index at or beyond RowCount steps RowCount - 1 times from the first row, so
+        ' the cursor ends on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -586,13 +586,13 @@ Partial Public MustInherit Class _SindProvDesc
 	''' <summary>
 	''' Moves the cursor to zero-based row Index. For Index 2 it rewinds and steps twice, landing on
 	''' the third row. Zero or a negative Index just rewinds to the first row. An Index at or beyond
-	''' RowCount steps RowCount times and ends past the last row.
+	''' RowCount steps RowCount - 1 times and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount THEN
 			Me.Rewind
-			For i As Integer = 0 to Me.RowCount - 1
+			For i As Integer = 0 to Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index > 0 THEN

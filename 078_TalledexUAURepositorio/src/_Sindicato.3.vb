@@ -265,16 +265,16 @@ Partial Public MustInherit Class _Sindicato
 	
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. An Index
-	''' of 0 or less lands on the first row. An Index of RowCount or more steps RowCount times and
-	''' ends past the last row. Any other value lands on zero-based row Index, so Index 2 makes two
-	''' MoveNext calls and stops on the third row.
+	''' of 0 or less lands on the first row. An Index of RowCount or more steps RowCount - 1 times
+	''' and ends on the last row. Any other value lands on zero-based row Index, so Index 2 makes
+	''' two MoveNext calls and stops on the third row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		Dim Counter As Integer
 		
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For Counter=0 To Me.RowCount-1
+			For Counter=0 To Me.RowCount-2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

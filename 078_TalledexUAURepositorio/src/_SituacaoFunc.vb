@@ -347,13 +347,13 @@ Public MustInherit Class _SituacaoFunc
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 3 gives Rewind then three
 	''' MoveNext calls, which is the fourth row. Index &lt;= 0 gives the first row. Index &gt;=
-	''' RowCount steps RowCount times, past the last row.
+	''' RowCount steps RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()	
 			Next
 		Else

@@ -469,12 +469,12 @@ Public MustInherit Class _SituacaoMilitar
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An index at or past RowCount moves RowCount times from the rewound position, which
-        ' leaves the cursor after the last row.
+        ' An index at or past RowCount moves RowCount - 1 times from the rewound position,
+        ' which leaves the cursor on the last row.
         If (Index >= Me.RowCount) Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -422,13 +422,14 @@ Public MustInherit Class _SituacaoRAIS
 #Region "ItemByIndex"
     ''' <summary>
     ''' Moves to a zero-based row. Negative or zero rewinds to the first row. An index at or past
-    ''' RowCount moves RowCount steps from the start, past the last row. Otherwise the cursor steps
-    ''' Index times. For example, Index 3 makes three MoveNext calls and lands on the fourth row.
+    ''' RowCount moves RowCount - 1 steps from the start, to the last row. Otherwise the cursor
+    ''' steps Index times. For example, Index 3 makes three MoveNext calls and lands on the fourth
+    ''' row.
     ''' </summary>
     public sub Item(Index As integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For Cont As Integer = 0 To Me.RowCount - 1
+            For Cont As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next 
             Exit Sub

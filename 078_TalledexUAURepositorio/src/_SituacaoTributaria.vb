@@ -951,12 +951,12 @@ Public MustInherit Class _SituacaoTributaria
 	Public Sub Item(Index As Integer)
 
 		' Navigation always restarts at the first row and steps forward. With RowCount 3:
-		' Index 5 rewinds and calls MoveNext three times; Index 0 or any negative value only
+		' Index 5 rewinds and calls MoveNext twice; Index 0 or any negative value only
 		' rewinds; Index 2 calls MoveNext twice, landing on the third row, so the index is
 		' zero-based.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For index1 As Integer = 0 To MyBase.RowCount - 1
+			For index1 As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 

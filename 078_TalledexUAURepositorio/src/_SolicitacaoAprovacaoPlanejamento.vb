@@ -2419,7 +2419,8 @@ Public MustInherit Class _SolicitacaoAprovacaoPlanejamento
 	''' <summary>
 	''' Positions the cursor by a zero-based index from the first row. Index 0 or negative stays on
 	''' the first row, and Index 3 calls MoveNext three times and lands on the fourth row. With
-	''' RowCount = 5, any Index of 5 or more calls MoveNext five times and leaves the cursor at EOF.
+	''' RowCount = 5, any Index of 5 or more calls MoveNext four times and leaves the cursor on the
+	''' last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		
@@ -2427,7 +2428,7 @@ Public MustInherit Class _SolicitacaoAprovacaoPlanejamento
 		' before the call.
 		If Index >= RowCount Then 
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 			Exit Sub

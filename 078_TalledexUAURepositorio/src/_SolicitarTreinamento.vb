@@ -999,11 +999,11 @@ Public MustInherit Class _SolicitarTreinamento
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' An Index at or beyond RowCount steps forward RowCount times from the first row. With 3
-        ' rows, Item(7) calls MoveNext three times.
+        ' An Index at or beyond RowCount steps forward RowCount - 1 times from the first row.
+        ' With 3 rows, Item(7) calls MoveNext twice.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -701,14 +701,14 @@ Public MustInherit Class _StatusCobranca
 	''' <summary>
 	''' Positions the cursor by zero-based index. An Index of 0 or less stays on the first row.
 	''' An Index of 2 calls MoveNext twice and lands on the third row. Any Index at or past
-	''' RowCount moves RowCount times and ends past the last row. With no rows, every index just
-	''' rewinds.
+	''' RowCount moves RowCount - 1 times and ends on the last row. With no rows, every index
+	''' just rewinds.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	Dim i As Int32
 		If Index >= Me.RowCount Then 
 			Me.Rewind()
-			For i = 0 To (Me.RowCount - 1) 
+			For i = 0 To (Me.RowCount - 2) 
 				Me.MoveNext()
 			Next
 		Elseif Index <= 0 Then 

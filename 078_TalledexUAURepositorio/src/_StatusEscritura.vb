@@ -374,8 +374,9 @@ Public MustInherit Class _StatusEscritura
     	
 
     ''' <summary>
-    ''' Positions the cursor at a zero-based row. An Index at or past RowCount moves RowCount
-    ''' times, ending after the last row. For example, RowCount 3 and Index 5 give three moves.
+    ''' Positions the cursor at a zero-based row. An Index at or past RowCount moves
+    ''' RowCount - 1 times, ending on the last row. For example, RowCount 3 and Index 5 give
+    ''' two moves.
     ''' An Index of 0 or below stays on the first row. Otherwise Index moves are made, so Index
     ''' 2 lands on the third row.
     ''' </summary>
@@ -383,7 +384,7 @@ Public MustInherit Class _StatusEscritura
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()    '   Move Back to the Begining
 
-            For innerLoop As Integer = 0 To MyBase.RowCount - 1
+            For innerLoop As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()       '   Move the cursor forward
             Next
             Exit Sub

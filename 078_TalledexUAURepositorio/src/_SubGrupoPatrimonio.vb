@@ -362,12 +362,12 @@ Public MustInherit Class _SubGrupoPatrimonio
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' Any index at or beyond RowCount moves RowCount times from the first row, which
-        ' leaves the cursor past the last row. Negative indexes and zero both land on the
-        ' first row.
+        ' Any index at or beyond RowCount moves RowCount - 1 times from the first row,
+        ' which leaves the cursor on the last row. Negative indexes and zero both land on
+        ' the first row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

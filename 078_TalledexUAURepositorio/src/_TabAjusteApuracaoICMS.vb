@@ -548,12 +548,11 @@ Private arm As TabAjusteApuracaoICMSColumnNames
     ''' </summary>
     Public Sub Item(ByVal Index as Integer)
 
-        ' At or beyond RowCount, the loop steps once per row from the first row, so the cursor
-        ' ends after the last row rather than on it. With 3 rows, Item(3) and Item(7) both take
-        ' three steps.
+        ' At or beyond RowCount, the loop steps once per row after the first, so the cursor
+        ' ends on the last row. With 3 rows, Item(3) and Item(7) both take two steps.
         If(Index >= Me.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 to Me.RowCount - 1
+            For i As Integer = 0 to Me.RowCount - 2
                 Me.MoveNext
             Next
             Return

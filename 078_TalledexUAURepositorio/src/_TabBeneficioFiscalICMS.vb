@@ -714,14 +714,14 @@ Public MustInherit Class _TabBeneficioFiscalICMS
 
     ''' <summary>
     ''' Positions are zero-based. Index 2 rewinds and moves twice, landing on the third row. Zero or
-    ''' negative rewinds to the first row. An index of RowCount or more moves RowCount times,
-    ''' leaving the cursor past the last row.
+    ''' negative rewinds to the first row. An index of RowCount or more moves RowCount - 1 times,
+    ''' leaving the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim cont As Integer
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For cont = 0 To (Me.RowCount - 1)
+            For cont = 0 To (Me.RowCount - 2)
                 Me.MoveNext()
 
             Next

@@ -399,15 +399,15 @@ Public MustInherit Class _TabCEST
 
 		''' <summary>
 		''' Moves the cursor to a zero-based row by rewinding and stepping forward. Index 0 or below
-		''' gives the first row. Index at or past RowCount steps RowCount times, which leaves the
-		''' cursor after the last row. For example, with 3 rows Item(2) lands on the third row and
-		''' Item(5) lands past it.
+		''' gives the first row. Index at or past RowCount steps RowCount - 1 times, which leaves
+		''' the cursor on the last row. For example, with 3 rows Item(2) lands on the third row and
+		''' Item(5) lands on it too.
 		''' </summary>
 		Public Sub Item(Index As Integer)
 
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

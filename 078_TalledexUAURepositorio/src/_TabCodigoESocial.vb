@@ -812,12 +812,12 @@ Public MustInherit Class _TabCodigoESocial
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
 
-        ' Any index at or past the row count leaves the cursor one past the last row, because
-        ' RowCount calls to MoveNext from the first row step over every row. With no rows loaded,
-        ' the loop does not run.
+        ' Any index at or past the row count leaves the cursor on the last row, because
+        ' RowCount - 1 calls to MoveNext from the first row reach it. With no rows loaded, the
+        ' loop does not run.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

@@ -289,11 +289,11 @@ Public MustInherit Class _TabCodigoServicoSRF
 
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An index at or beyond RowCount moves from the first row RowCount times, which leaves the
-		' cursor past the last row.
+		' An index at or beyond RowCount moves from the first row RowCount - 1 times, which leaves
+		' the cursor on the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 		Else

@@ -786,9 +786,9 @@ Public MustInherit Class _TabCodigoTributacaoNacional
 
 	''' <summary>
 	''' Positions the cursor by zero-based row index, with the first row at 0. An index of 0 or
-	''' below rewinds to the first row. An index of RowCount or more moves past every row and leaves
-	''' the cursor after the last one. Index 3 rewinds and then moves forward three times, landing
-	''' on the fourth row.
+	''' below rewinds to the first row. An index of RowCount or more moves to the last row and
+	''' leaves the cursor there. Index 3 rewinds and then moves forward three times, landing on the
+	''' fourth row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
@@ -798,7 +798,7 @@ Public MustInherit Class _TabCodigoTributacaoNacional
 
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount -1
+			For i = 0 To Me.RowCount -2
 
 				Me.MoveNext()
 

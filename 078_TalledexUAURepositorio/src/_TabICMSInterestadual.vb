@@ -690,7 +690,7 @@ Public MustInherit Class _TabICMSInterestadual
 	End Function
 
 	''' <summary>
-	''' Index at or past RowCount moves past the last row. Zero or a negative index goes to the
+	''' Index at or past RowCount moves to the last row. Zero or a negative index goes to the
 	''' first row. Otherwise the cursor moves Index times from the first row, so Index 3 lands on
 	''' the fourth row.
 	''' </summary>
@@ -700,7 +700,7 @@ Public MustInherit Class _TabICMSInterestadual
 
 			MyBase.Rewind()
 
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 
 				MyBase.MoveNext()
 

@@ -358,14 +358,14 @@ Public MustInherit Class _TabIRRFDependente
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index. For example, Index 2 rewinds and then
     ''' calls MoveNext twice, which lands on the third row. An Index of zero or less stays on
-    ''' the first row. An Index of RowCount or more steps past the last row to EOF.
+    ''' the first row. An Index of RowCount or more steps to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             Rewind()
             Dim i As Integer
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next i
         ElseIf Index <= 0 Then

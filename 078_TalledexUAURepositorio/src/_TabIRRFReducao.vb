@@ -1021,7 +1021,7 @@ End Function
 			'Posiciona no Comeco
 			Me.Rewind()
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 
 				'Move Para o Próximo
 				Me.MoveNext()

@@ -417,15 +417,16 @@ Public MustInherit Class _TabIndicadorOperacao
 
     ''' <summary>
     ''' The index is clamped rather than rejected. Zero or less rewinds to the first row.
-    ''' RowCount or more rewinds and then steps forward once per row, which leaves the cursor
-    ''' past the last row. Otherwise it steps Index times, so Index 3 ends on the fourth row.
+    ''' RowCount or more rewinds and then steps forward once per row after the first, which
+    ''' leaves the cursor on the last row. Otherwise it steps Index times, so Index 3 ends on
+    ''' the fourth row.
     ''' Every call starts from Rewind, so its cost grows with Index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then

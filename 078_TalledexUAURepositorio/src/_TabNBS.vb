@@ -793,13 +793,13 @@ Public MustInherit Class _TabNBS
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or past RowCount moves RowCount times from the start, which leaves the
-        ' cursor past the last row. An index of zero or less stays on the first row. Otherwise the
+        ' An index at or past RowCount moves RowCount - 1 times from the start, which leaves the
+        ' cursor on the last row. An index of zero or less stays on the first row. Otherwise the
         ' index is zero-based: Index 2 means two MoveNext calls, which lands on the third row.
         ' Each call walks from the start, so the cost grows with Index.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

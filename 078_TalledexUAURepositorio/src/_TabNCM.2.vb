@@ -14,12 +14,12 @@ Partial Class _TabNCM
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping, so the cost grows with Index. Index 2 lands
 	''' on the third row, and Index 0 or less stays on the first. Index at or past RowCount
-	''' steps RowCount times, past the last row.
+	''' steps RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= [RowCount] Then
 			Me.Rewind()
-			For i As Integer = 0 To [RowCount] - 1
+			For i As Integer = 0 To [RowCount] - 2
 				Me.MoveNext()
 			Next
 			Return

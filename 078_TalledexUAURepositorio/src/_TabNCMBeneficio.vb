@@ -332,14 +332,14 @@ Partial Public MustInherit Class _TabNCMBeneficio
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and stepping forward. Index 2 with
 	''' RowCount 5 takes two MoveNext calls. Zero or a negative index stays at the first row. An
-	''' index of RowCount or more takes RowCount steps, which ends past the last row instead of
-	''' raising an error.
+	''' index of RowCount or more takes RowCount - 1 steps, which ends on the last row instead
+	''' of raising an error.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -845,13 +845,13 @@ Public MustInherit Class _TabNaturezaRendimentoReinf
 	''' <summary>
 	''' Moves the cursor by stepping forward from the first row. Index 2 gives two MoveNext
 	''' calls, landing on the third row. Zero or a negative index stays on the first row. An
-	''' index of RowCount or more steps RowCount times, which goes past the last row.
+	''' index of RowCount or more steps RowCount - 1 times, which goes to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

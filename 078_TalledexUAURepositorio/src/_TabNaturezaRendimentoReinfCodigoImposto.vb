@@ -676,7 +676,7 @@ End Function
 ''' <summary>
 ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index
 ''' is zero-based: Index 2 rewinds and calls MoveNext twice, landing on the third row. Index
-''' at or past RowCount walks every row and leaves the cursor past the end. Zero or a
+''' at or past RowCount walks every row and leaves the cursor on the last row. Zero or a
 ''' negative Index stays on the first row.
 ''' </summary>
 Public Sub Item(Index As Int32)
@@ -686,7 +686,7 @@ Dim i As Int32
 If Index >= Me.RowCount Then
 
 Me.Rewind()
-For i = 0 To Me.RowCount - 1
+For i = 0 To Me.RowCount - 2
 
 	Me.MoveNext()
 

@@ -161,15 +161,15 @@ Public MustInherit Class _TabObservacaoLancFiscal
     ''' <summary>
     ''' Positions the cursor on the row at zero-based Index by rewinding and stepping forward,
     ''' so each call costs Index moves. Index 0 or below stays on the first row. Index at or
-    ''' beyond RowCount moves RowCount times and ends past the last row. Example: with 3 rows,
-    ''' Index 2 rewinds and moves twice to the third row, while Index 5 moves three times and
-    ''' leaves the cursor past the end.
+    ''' beyond RowCount moves RowCount - 1 times and ends on the last row. Example: with 3
+    ''' rows, Index 2 rewinds and moves twice to the third row, while Index 5 moves twice and
+    ''' leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i = 0 To (MyBase.RowCount - 1)
+            For i = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next i
         ElseIf (Index <= 0) Then

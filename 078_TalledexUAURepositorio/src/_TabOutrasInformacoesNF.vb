@@ -883,13 +883,13 @@ Public MustInherit Class _TabOutrasInformacoesNF
 	''' <summary>
 	''' Moves the current row by Index, counting zero-based from the start. Index 0 or below rewinds
 	''' to the first row. Index 2 takes two MoveNext steps to the third row. An Index of RowCount or
-	''' more takes RowCount steps, which is past the last row.
+	''' more takes RowCount - 1 steps, which reaches the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -637,14 +637,14 @@ Public MustInherit Class _TabRet
 
 	''' <summary>
 	''' Positions by rewinding and stepping forward, so cost grows with Index. Zero or a negative
-	''' index lands on the first row; an index at or above RowCount steps RowCount times and ends
-	''' one past the last row.
+	''' index lands on the first row; an index at or above RowCount steps RowCount - 1 times and
+	''' ends on the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         Else

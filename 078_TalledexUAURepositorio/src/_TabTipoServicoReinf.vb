@@ -937,8 +937,8 @@ Public MustInherit Class _TabTipoServicoReinf
     
     ''' <summary>
     ''' Positions the cursor by stepping forward from the first row. With 3 rows, Index 2
-    ''' rewinds and moves twice, landing on the third row. Index 3 or more moves three times,
-    ''' past the last row. Index 0 or less stays on the first row.
+    ''' rewinds and moves twice, landing on the third row. Index 3 or more moves twice, to
+    ''' the last row. Index 0 or less stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
@@ -946,7 +946,7 @@ Public MustInherit Class _TabTipoServicoReinf
         ' this branch and only rewinds.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind
-            For i = 0 To (MyBase.RowCount - 1)
+            For i = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext
             Next
             Return

@@ -663,12 +663,12 @@ Public MustInherit Class _TabelasESocial
     Public Sub Item(ByVal Index as Integer)
     Dim IndiceI As Integer
 
-    ' An index at or past RowCount steps RowCount times from the start, which leaves the cursor
-    ' past the last row rather than on it. With five rows, Item(7) makes five moves and ends at
-    ' EOF.
+    ' An index at or past RowCount steps RowCount - 1 times from the start, which leaves the
+    ' cursor on the last row. With five rows, Item(7) makes four moves and ends on the last
+    ' row.
     If Index >= RowCount Then
         Rewind()
-        For IndiceI = 0 To RowCount - 1
+        For IndiceI = 0 To RowCount - 2
         MoveNext()
         Next
         Exit Sub

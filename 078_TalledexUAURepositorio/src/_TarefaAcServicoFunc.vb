@@ -436,7 +436,7 @@ Public MustInherit Class _TarefaAcServicoFunc
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            pos = Me.RowCount - 1
+            pos = Me.RowCount - 2
             For newpos = 0 To pos
                 Me.MoveNext()
             Next

@@ -844,13 +844,13 @@ Public MustInherit Class _TarefaServico
 	''' <summary>
 	''' Moves the cursor to a zero-based row by rewinding and calling MoveNext Index times. Index 0
 	''' or any negative value stays on the first row. An Index equal to or above RowCount calls
-	''' MoveNext RowCount times, which goes past the last row. Example: with 5 rows, Index 2 gives
-	''' the third row and Index 7 goes past the fifth.
+	''' MoveNext RowCount - 1 times, which goes to the last row. Example: with 5 rows, Index 2
+	''' gives the third row and Index 7 goes to the fifth.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If (Index >= RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -2186,10 +2186,10 @@ Public MustInherit Class _TarifaAuditoriaCategoriaCap
 		Public Sub [Item](ByVal Index As Integer)
 
 			' An index at or past the end steps through all rows. With RowCount 3 and Index 5, the
-			' cursor rewinds, makes three MoveNext calls and ends after the last row.
+			' cursor rewinds, makes two MoveNext calls and ends on the last row.
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next i
 				Exit Sub

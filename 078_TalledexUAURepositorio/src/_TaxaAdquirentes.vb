@@ -1523,12 +1523,12 @@ Public MustInherit Class _TaxaAdquirentes
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An Index at or beyond RowCount steps RowCount times from the first row. This leaves
-        ' the cursor past the last row instead of raising an error. With no rows, RowCount is
-        ' 0, so any Index of 0 or more takes this branch and only Rewind runs.
+        ' An Index at or beyond RowCount steps RowCount - 1 times from the first row. This
+        ' leaves the cursor on the last row instead of raising an error. With no rows,
+        ' RowCount is 0, so any Index of 0 or more takes this branch and only Rewind runs.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
 

@@ -405,12 +405,12 @@ Public MustInherit Class _TerminaisPgto
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index. Index 3 means rewind and then three MoveNext
 	''' calls, so the fourth row. Zero or a negative index gives the first row. An index of RowCount
-	''' or more steps RowCount times, which leaves the cursor past the last row.
+	''' or more steps RowCount - 1 times, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)		
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf(Index <= 0) Then

@@ -686,12 +686,12 @@ Partial Public MustInherit Class _Terreno
         Dim i As Integer
 
         ' This check runs before the Index <= 0 check. With RowCount 0 and Index 0 it takes this
-        ' branch: it rewinds, and the loop from 0 to -1 runs no steps.
+        ' branch: it rewinds, and the loop from 0 to -2 runs no steps.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            ' An index at or past the end makes RowCount moves from the start, which goes one step
-            ' beyond the last row's position instead of stopping on it.
-            For i = 0 To Me.RowCount - 1
+            ' An index at or past the end makes RowCount - 1 moves from the start, which goes to
+            ' the last row's position.
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

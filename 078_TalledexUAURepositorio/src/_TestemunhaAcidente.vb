@@ -507,13 +507,13 @@ End Function
 Public Sub Item(ByVal Index As Integer)
     ' The cursor is positioned by a zero-based index: rewind, then step forward, so each call
     ' costs Index moves. An index of 0 or less lands on the first row. An index at or past
-    ' RowCount steps RowCount times and ends past the last row. Example: with 5 rows, Item(2)
-    ' rewinds and moves twice to the third row, and Item(7) moves 5 times. With no rows the loops
+    ' RowCount steps RowCount - 1 times and ends on the last row. Example: with 5 rows, Item(2)
+    ' rewinds and moves twice to the third row, and Item(7) moves 4 times. With no rows the loops
     ' do nothing.
     If (Index >= MyBase.RowCount()) Then
         Dim cont As Integer
         MyBase.Rewind()
-        For cont = 0 To MyBase.RowCount() - 1
+        For cont = 0 To MyBase.RowCount() - 2
             MyBase.MoveNext()
         Next
 

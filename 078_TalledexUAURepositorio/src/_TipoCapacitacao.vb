@@ -495,13 +495,13 @@ Public MustInherit Class _TipoCapacitacao
 	''' <summary>
 	''' Positions the current row by zero-based index. Index 0 or less rewinds. Index 2 rewinds
 	''' and moves twice, landing on the third row. Index at or above RowCount, for example 5
-	''' with RowCount 3, moves forward RowCount times from the rewound position.
+	''' with RowCount 3, moves forward RowCount - 1 times from the rewound position.
 	''' </summary>
 	Public Sub [Item](Index As Integer )
 
 		If (Index >=  Me.RowCount) Then
 			Me.Rewind()
-			For count As Integer = 0 To (Me.RowCount - 1)
+			For count As Integer = 0 To (Me.RowCount - 2)
 				Me.MoveNext()
 			Next
 				Return

@@ -720,15 +720,15 @@ End Class
 ''' <summary>
 ''' This moves the cursor by rewinding and then stepping forward, so the cost grows with Index.
 ''' For example, Item(2) rewinds and calls MoveNext twice, which lands on the third row. Any
-''' Index of 0 or less goes to the first row. Any Index of RowCount or more steps RowCount
-''' times, which leaves the cursor past the last row.
+''' Index of 0 or less goes to the first row. Any Index of RowCount or more steps RowCount - 1
+''' times, which leaves the cursor on the last row.
 ''' </summary>
 Public Sub Item (Index As Integer)
    	
 	If Index >= Me.RowCount Then
 		Me.Rewind()
 
-		For i As Integer = 0 To (Me.RowCount - 1)
+		For i As Integer = 0 To (Me.RowCount - 2)
 			Me.MoveNext()
 		Next
 	Else

@@ -315,14 +315,14 @@ return MyBase.LoadFromSql(strUAUADODB + s_Parameter, params, UAUADODB.CommandTyp
 		''' <summary>
 		''' Positions are zero-based and counted from the first row. For example, Index 2 rewinds
 		''' and moves twice, landing on the third row. Zero or a negative Index gives the first row.
-		''' Index &gt;= RowCount moves past the last row.
+		''' Index &gt;= RowCount moves to the last row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 
 
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i As Integer = 0 To MyBase.RowCount - 1
+				For i As Integer = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

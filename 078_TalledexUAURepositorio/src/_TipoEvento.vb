@@ -232,8 +232,8 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
     End Function
 
     ''' <summary>
-    ''' Moves the cursor to a zero-based row. An index at or past RowCount walks past the last row
-    ''' to EOF, zero or negative stays on the first row, and 3 lands on the fourth row.
+    ''' Moves the cursor to a zero-based row. An index at or past RowCount walks to the last row,
+    ''' zero or negative stays on the first row, and 3 lands on the fourth row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
@@ -241,7 +241,7 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
         If (Index >= Me.RowCount) Then
             Me.Rewind()
 
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -463,15 +463,15 @@ Public MustInherit Class _TipoImposto
 
 	''' <summary>
 	''' Index is clamped. Values of zero or less go to the first row. Values of RowCount or more
-	''' move RowCount times from the first row, one step past the last. With RowCount 5, Item(2)
-	''' moves twice and lands on the third row, and Item(7) moves five times.
+	''' move RowCount - 1 times from the first row, to the last row. With RowCount 5, Item(2)
+	''' moves twice and lands on the third row, and Item(7) moves four times.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 			Dim i As Integer
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			Exit Sub

@@ -560,17 +560,17 @@ Public MustInherit Class _TipoOcorrencia
 
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. With RowCount 3,
-    ''' Index 2 takes two MoveNext calls and lands on the third row. Index 5 takes three calls and
-    ''' ends past the last row, and Index 0 or below stays on the first row.
+    ''' Index 2 takes two MoveNext calls and lands on the third row. Index 5 takes two calls and
+    ''' ends on the last row, and Index 0 or below stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or beyond RowCount steps through every row, so the cursor ends past the last
-        ' row rather than on it.
+        ' An index at or beyond RowCount steps through every row, so the cursor ends on the last
+        ' row.
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

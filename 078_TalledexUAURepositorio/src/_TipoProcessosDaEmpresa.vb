@@ -567,14 +567,14 @@ Public MustInherit Class _TipoProcessosDaEmpresa
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. Index 2 gives two
     ''' MoveNext calls and lands on the third row. Index 0 or less stays on the first row. An index
-    ''' at or beyond RowCount steps RowCount times from the first row. For example, with RowCount 3
-    ''' and Index 5 there are three MoveNext calls, which leave the cursor past the last row instead
-    ''' of raising an error.
+    ''' at or beyond RowCount steps RowCount - 1 times from the first row. For example, with
+    ''' RowCount 3 and Index 5 there are two MoveNext calls, which leave the cursor on the last row
+    ''' instead of raising an error.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1 Step 1
+            For i As Integer = 0 To MyBase.RowCount - 2 Step 1
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

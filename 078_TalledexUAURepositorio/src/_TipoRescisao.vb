@@ -485,13 +485,13 @@ Public MustInherit Class _TipoRescisao
     ''' <summary>
     ''' Positions the cursor by stepping from the first row. Example with RowCount 5: Index 2
     ''' makes two MoveNext calls and lands on the third row. Index 0 or below stays on the first
-    ''' row. Index 5 or above makes five calls, one step past the last row.
+    ''' row. Index 5 or above makes four calls, to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
             Dim i As Integer
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -336,14 +336,14 @@ Public MustInherit Class _TipoTreinamento
 		''' <summary>
 		''' Positions the cursor by rewinding and stepping forward Index times. For example, Index 3
 		''' makes three MoveNext calls and lands on the fourth row. Index 0 or below stays on the
-		''' first row. Index at or beyond RowCount steps RowCount times, one step past the last row.
+		''' first row. Index at or beyond RowCount steps RowCount - 1 times, to the last row.
 		''' </summary>
 		Public Sub Item(Index As Integer)
 			
 			If (Index >= Me.RowCount) Then
 				Dim Count As Integer
 				MyBase.Rewind()
-				For Count= 0 To Me.RowCount - 1
+				For Count= 0 To Me.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			Else

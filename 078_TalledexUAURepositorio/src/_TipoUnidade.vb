@@ -275,14 +275,14 @@ Public MustInherit Class _TipoUnidade
 
 	''' <summary>
 	''' Positions the cursor by stepping from the first row. An Index of zero or less lands on
-	''' the first row. An Index of RowCount or more steps RowCount times, which leaves the
-	''' cursor past the last row. For example, with 3 rows, Index 1 gives one MoveNext and lands
-	''' on the second row, while Index 5 gives three MoveNext calls and ends past the end.
+	''' the first row. An Index of RowCount or more steps RowCount - 1 times, which leaves the
+	''' cursor on the last row. For example, with 3 rows, Index 1 gives one MoveNext and lands
+	''' on the second row, while Index 5 gives two MoveNext calls and ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 			Exit Sub

@@ -382,14 +382,14 @@ Public MustInherit Class _TipoVacinas
 	End Function
 
 	''' <summary>
-	''' Index is clamped. Zero or less rewinds to the first row, and RowCount or more moves past the
-	''' last row, so the view ends at EOF. For example, Index 2 rewinds and calls MoveNext twice,
-	''' which lands on the third row.
+	''' Index is clamped. Zero or less rewinds to the first row, and RowCount or more moves to the
+	''' last row. For example, Index 2 rewinds and calls MoveNext twice, which lands on the third
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For IntI As Integer = 0 To Me.RowCount - 1
+			For IntI As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext	
 			Next
 		Else

@@ -1332,10 +1332,10 @@ Public MustInherit Class _TipoVenc
 		
 		Dim i as Integer
 
-		' An index at or past RowCount steps RowCount times, which moves past the last row.
+		' An index at or past RowCount steps RowCount - 1 times, which moves to the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.[Rewind]()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

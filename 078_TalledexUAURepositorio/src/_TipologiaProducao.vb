@@ -764,7 +764,7 @@ End Class
 			Dim i As Integer
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i = 0 To Me.RowCount - 1
+				For i = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 			Elseif Index <= 0 Then

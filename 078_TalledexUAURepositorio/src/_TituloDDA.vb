@@ -2002,14 +2002,14 @@ Public MustInherit Class _TituloDDA
     ''' <summary>
     ''' Moves to the zero-based row Index by rewinding and stepping forward, so the cost grows
     ''' with Index. Index 0 or below stays on the first row. Index 2 makes two MoveNext calls
-    ''' and ends on the third row. An Index at or above RowCount steps RowCount times, one step
-    ''' past the last row: with RowCount 3 and Index 5, three MoveNext calls are made.
+    ''' and ends on the third row. An Index at or above RowCount steps RowCount - 1 times, to
+    ''' the last row: with RowCount 3 and Index 5, two MoveNext calls are made.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= Me.RowCount Then
             Rewind()
-            Dim brag As Integer = Me.RowCount - 1
+            Dim brag As Integer = Me.RowCount - 2
             For i = 0 To brag
                 Me.MoveNext()
             Next

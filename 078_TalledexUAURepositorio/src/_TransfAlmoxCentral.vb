@@ -1145,12 +1145,12 @@ Public MustInherit Class _TransfAlmoxCentral
 
     Public Sub Item(ByVal Index As Integer)
 
-        ' Index is zero-based. An index at or past RowCount moves RowCount steps from the
-        ' first row, ending one past the last row; for RowCount 3 and Index 5 that is three
+        ' Index is zero-based. An index at or past RowCount moves RowCount - 1 steps from
+        ' the first row, ending on the last row; for RowCount 3 and Index 5 that is two
         ' MoveNext calls.
         If (Index >= MyBase.RowCount) Then
             MyBase.Rewind()
-            For index2 As Integer = 0 To ((MyBase.RowCount) - 1)
+            For index2 As Integer = 0 To ((MyBase.RowCount) - 2)
                 MyBase.MoveNext()
             Next
         ElseIf (Index <= 0) Then

@@ -514,13 +514,13 @@ Partial Public MustInherit Class _TransfBco
 
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so the cost grows with Index. With
-	''' RowCount 3: Index 2 takes two MoveNext calls from the first row, Index 5 takes three
-	''' (past the last row), and Index 0 or a negative value stays on the first row.
+	''' RowCount 3: Index 2 takes two MoveNext calls from the first row, Index 5 takes two (to
+	''' the last row), and Index 0 or a negative value stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= RowCount Then
 			Call Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				Call MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1603,9 +1603,9 @@ Public MustInherit Class _TranspSi
     
     If Index >= MyBase.RowCount Then 'positiona no fim'
       Me.Rewind()
-      ' RowCount moves from the rewound position, one more than reaching the last row needs, so
-      ' the cursor ends at the end of the set.
-      For i = 0 To (MyBase.RowCount - 1)
+      ' RowCount - 1 moves from the rewound position, so the cursor ends on the last row of the
+      ' set.
+      For i = 0 To (MyBase.RowCount - 2)
         Me.MoveNext()
       Next
       Return

@@ -572,14 +572,14 @@ Public MustInherit Class _Transporte
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. Zero or a
-    ''' negative Index gives the first row. An Index at or above RowCount steps forward RowCount
-    ''' times, past the last row. With RowCount 5, Item(2) makes two MoveNext calls and lands on the
-    ''' third row, while Item(9) makes five. With no rows, only the Rewind runs.
+    ''' negative Index gives the first row. An Index at or above RowCount steps forward RowCount - 1
+    ''' times, to the last row. With RowCount 5, Item(2) makes two MoveNext calls and lands on the
+    ''' third row, while Item(9) makes four. With no rows, only the Rewind runs.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Int32 = 0 To MyBase.RowCount - 1
+            For i As Int32 = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -2372,7 +2372,7 @@ Dim objTransporteConfCurrent As New TransporteConf()
 		' Se o Index for igual ao RowCount, o usuário está querendo ir para a última linha, que é: RowCount - 1.
 		'
 		MyBase.Rewind()
-		For i = 0 To Me.RowCount - 1
+		For i = 0 To Me.RowCount - 2
 		  MyBase.MoveNext()
 		Next
 	  Else

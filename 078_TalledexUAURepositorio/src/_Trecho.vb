@@ -458,11 +458,12 @@ Public MustInherit Class _Trecho
 		Dim I As Integer
 		
 		' Positions the cursor by stepping forward from the first row. Index 0 or below stays on
-		' the first row. Index at or above RowCount makes RowCount moves, going past the last row.
+		' the first row. Index at or above RowCount makes RowCount - 1 moves, going to the last
+		' row.
 		' Example: with RowCount 5, Index 2 takes two MoveNext calls and lands on the third row.
 		If Index >= RowCount Then
 			Me.Rewind()
-			For I = 0 To RowCount - 1
+			For I = 0 To RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

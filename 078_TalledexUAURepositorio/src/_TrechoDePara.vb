@@ -359,13 +359,13 @@ Public MustInherit Class _TrechoDePara
 
 	Public Sub Item(ByVal Index As Int32)
 		
-		' Index beyond the last row rewinds and then moves RowCount times, which leaves the
-		' cursor one step past the last row. Index zero or negative stops at the first row.
+		' Index beyond the last row rewinds and then moves RowCount - 1 times, which leaves
+		' the cursor on the last row. Index zero or negative stops at the first row.
 		' Otherwise the cursor moves Index times from the first row, so with 5 rows, Index 2
 		' lands on the third row.
 		If (Index >= Me.RowCount) Then
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf (Index <= 0) then

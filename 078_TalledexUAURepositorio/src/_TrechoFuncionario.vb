@@ -349,15 +349,15 @@ Public MustInherit Class _TrechoFuncionario
 
 		''' <summary>
 		''' Positions the cursor on a zero-based row. An Index of 0 or below lands on the first row.
-		''' An Index at or past RowCount moves RowCount times from the start, the same as Index =
-		''' RowCount. With 3 rows, Index 2 moves twice and lands on the third row, and Index 7 moves
-		''' three times.
+		''' An Index at or past RowCount moves RowCount - 1 times from the start, the same as Index
+		''' = RowCount. With 3 rows, Index 2 moves twice and lands on the third row, and Index 7
+		''' moves twice.
 		''' </summary>
 		Public Sub Item(Index As Integer)
 			If (Index >= Me.RowCount) Then
 				Me.Rewind
 
-				For i As Integer = 0 To Me.RowCount - 1
+				For i As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext
 				Next
 			ElseIf (Index <= 0) Then

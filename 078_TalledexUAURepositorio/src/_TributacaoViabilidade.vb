@@ -1269,13 +1269,13 @@ Public MustInherit Class _TributacaoViabilidade
     ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward, so the
     ''' cost grows with Index. For example, Index 3 rewinds and calls MoveNext three times, which
     ''' lands on the fourth row. An Index of zero or less lands on the first row. An Index at or
-    ''' beyond RowCount steps RowCount times from the first row, which ends one past the last row.
+    ''' beyond RowCount steps RowCount - 1 times from the first row, which ends on the last row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -865,12 +865,12 @@ Return campos
 
  Public Sub Item(Index As Integer)
 
-  ' An index at or past RowCount moves past the last row. For example, with 3 rows and
-  ' Index 5, Rewind is followed by 3 MoveNext calls, which leaves the cursor after the
+  ' An index at or past RowCount moves to the last row. For example, with 3 rows and
+  ' Index 5, Rewind is followed by 2 MoveNext calls, which leaves the cursor on the
   ' last row.
   If Index >= Me.RowCount Then
    Me.Rewind()
-   For i As Integer = 0 To Me.RowCount - 1
+   For i As Integer = 0 To Me.RowCount - 2
     Me.MoveNext() 
    Next
 Exit Sub

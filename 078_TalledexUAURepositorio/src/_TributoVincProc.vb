@@ -1541,10 +1541,11 @@ Public MustInherit Class _TributoVincProc
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
-        ' An index at or past RowCount makes RowCount moves, so 7 with 5 rows ends where 5 would.
+        ' An index at or past RowCount makes RowCount - 1 moves, so 7 with 5 rows ends where 5
+        ' would.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

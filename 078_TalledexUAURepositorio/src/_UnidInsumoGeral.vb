@@ -867,7 +867,7 @@ Public MustInherit Class _UnidInsumoGeral
 	''' <summary>
 	''' Positions the cursor by index from the first row. For example, Index 3 rewinds and then
 	''' moves forward three times, landing on the fourth row. An index of zero or below stays on the
-	''' first row. An index at or beyond RowCount ends past the last row.
+	''' first row. An index at or beyond RowCount ends on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
         If Index >= Me.RowCount Then
@@ -875,9 +875,9 @@ Public MustInherit Class _UnidInsumoGeral
             Dim i As Integer = 0
 
             ' VB evaluates the Step expression once, before the loop starts, while i is 0, so the
-            ' step is 1. This moves RowCount times from the first row, which leaves the cursor
-            ' past the last row.
-            For i = 0 To Me.RowCount - 1 Step i + 1
+            ' step is 1. This moves RowCount - 1 times from the first row, which leaves the
+            ' cursor on the last row.
+            For i = 0 To Me.RowCount - 2 Step i + 1
                 Me.MoveNext()
             Next
         Else

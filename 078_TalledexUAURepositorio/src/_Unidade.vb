@@ -355,14 +355,14 @@ Public MustInherit Class _Unidade
 
 	''' <summary>
 	''' Moves the cursor to a zero-based row number by rewinding and then stepping forward. An
-	''' index at or beyond RowCount steps past the last row and leaves the cursor at EOF. Zero
-	''' or a negative index leaves the cursor on the first row. Example: Item(2) rewinds and
-	''' calls MoveNext twice, so it lands on the third row.
+	''' index at or beyond RowCount steps to the last row. Zero or a negative index leaves the
+	''' cursor on the first row. Example: Item(2) rewinds and calls MoveNext twice, so it
+	''' lands on the third row.
 	''' </summary>
 	Public Sub Item(Index As Int32)
 		If Index >= Me.RowCount Then
 			Rewind()
-			For i As Int32 = 0 To Me.RowCount - 1
+			For i As Int32 = 0 To Me.RowCount - 2
 				MoveNext()
 			Next
 			Return

@@ -918,13 +918,13 @@ Public MustInherit Class _UnidadeDepositario
     ''' <summary>
     ''' Positions the cursor by walking from the first row, so the cost grows with Index. Index is
     ''' zero based: Index 2 makes two MoveNext calls and lands on the third row. Index at or past
-    ''' RowCount walks RowCount steps, so with 5 rows, Index 7 ends past the last row. Zero or a
+    ''' RowCount walks RowCount - 1 steps, so with 5 rows, Index 7 ends on the last row. Zero or a
     ''' negative Index rewinds to the first row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Exit Sub

@@ -512,13 +512,13 @@ Partial Public MustInherit Class _UnidadeDetalhe
 
 		Dim i As Integer = 0
 
-		' An index of RowCount or more moves RowCount times from the first row, leaving the
-		' cursor past the last row rather than on it.
+		' An index of RowCount or more moves RowCount - 1 times from the first row, leaving
+		' the cursor on the last row.
 		If Index >= Me.RowCount Then
 
 			Me.Rewind
 
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 
 				Me.MoveNext
 

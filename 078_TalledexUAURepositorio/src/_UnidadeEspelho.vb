@@ -1190,11 +1190,11 @@ Public MustInherit Class _UnidadeEspelho
 	Public Shadows Sub Item(ByVal Index As Integer)
 
 		' An index at or past RowCount walks the cursor over every row from the start. The
-		' cursor ends past the last row and no error is raised.
+		' cursor ends on the last row and no error is raised.
 		If Index >= Me.RowCount Then
 			Dim iCont As Integer = 0
 			MyBase.Rewind()
-			For iCont = 0 To (Me.RowCount - 1)
+			For iCont = 0 To (Me.RowCount - 2)
 				MyBase.MoveNext()
 			Next
 			Exit Sub

@@ -109,10 +109,10 @@ Partial Public MustInherit Class _UnidadePer
     Public Sub Item(ByVal Index As Int32)
 
         ' An index at or past the end is not an error. With five rows and Index 7, the loop
-        ' runs five times, the same count as an index one beyond the last row.
+        ' runs four times, the same count as an index one beyond the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Int32 = 0 To MyBase.RowCount - 1
+            For i As Int32 = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

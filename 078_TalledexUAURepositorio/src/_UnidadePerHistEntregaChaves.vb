@@ -1436,12 +1436,12 @@ Public MustInherit Class _UnidadePerHistEntregaChaves
 	#Region "Item Properties e Funções Item()"
 
 	Public Sub Item(ByVal Index as Integer)
-		' An index at or beyond RowCount moves RowCount steps from the start, which goes past
-		' the last row; with 5 rows, Item(7) steps 5 times. An index of 0 or below stays on
-		' the first row.
+		' An index at or beyond RowCount moves RowCount - 1 steps from the start, which goes
+		' to the last row; with 5 rows, Item(7) steps 4 times. An index of 0 or below stays
+		' on the first row.
 		If Index >= RowCount Then 
 			Rewind()
-			For I as Integer = 0 to RowCount - 1
+			For I as Integer = 0 to RowCount - 2
 				MoveNext()
 			Next
 		

@@ -1598,15 +1598,15 @@ Public MustInherit Class _UnidadeProprietario
 		''' <summary>
 		''' Positions the cursor on the zero-based row Index by rewinding and stepping forward.
 		''' Index 2 takes two MoveNext calls and lands on the third row. Index 0 or below stays
-		''' on the first row. Index at or above RowCount takes RowCount steps and ends past the
-		''' last row (EOF).
+		''' on the first row. Index at or above RowCount takes RowCount - 1 steps and ends on
+		''' the last row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				' RowCount steps from the first row moves one past the last, leaving the view
-				' at EOF rather than on the last row.
-				For y As Integer = 0 To Me.RowCount - 1
+				' RowCount - 1 steps from the first row move to the last row, leaving the
+				' view on it.
+				For y As Integer = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

@@ -621,8 +621,8 @@ Public MustInherit Class _UnidadeProprietarioHist
     ''' <summary>
     ''' Positions the cursor by a zero-based row index, starting from the first row each time.
     ''' Index 0 or less stays on the first row. With 5 rows, Index 2 rewinds and moves twice,
-    ''' landing on the third row. Index 5 or more makes one move per row from the first row,
-    ''' which leaves the cursor after the last row.
+    ''' landing on the third row. Index 5 or more makes one move per row after the first,
+    ''' which leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -631,9 +631,8 @@ Public MustInherit Class _UnidadeProprietarioHist
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            ' Runs RowCount times from the first row, one step more than is needed to reach
-            ' the last row.
-            For i = 0 To Me.RowCount - 1
+            ' Runs RowCount - 1 times from the first row.
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -799,14 +799,14 @@ Partial Public MustInherit Class _UsrCampoPermPrdSrv
 	''' <summary>
 	''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward. For
 	''' example, Index 3 steps three times and lands on the fourth row. An Index of 0 or less stays
-	''' on the first row. An Index at or beyond RowCount steps RowCount times, which ends one past
+	''' on the first row. An Index at or beyond RowCount steps RowCount - 1 times, which ends on
 	''' the last row.
 	''' </summary>
 	Public Sub Item(ByVal [Index] As Integer)
 
 		If [Index] >= Me.RowCount Then
 			Me.Rewind()
-			For x As Integer = 0 To Me.RowCount - 1
+			For x As Integer = 0 To Me.RowCount - 2
 
 				Me.MoveNext()
 

@@ -615,14 +615,14 @@ Public MustInherit Class _UsrGrpAtualizaBD
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward. With 3 rows,
     ''' Index 2 makes two MoveNext calls and stops on the third row. Index 0 or below stays on
-    ''' the first row. Index 3 or above makes 3 calls, which leaves the cursor past the last
+    ''' the first row. Index 3 or above makes 2 calls, which leaves the cursor on the last
     ''' row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= RowCount Then
             Me.Rewind()
-            For cont As Int32 = 0 To RowCount - 1
+            For cont As Int32 = 0 To RowCount - 2
                 Me.MoveNext()
             Next
         Else

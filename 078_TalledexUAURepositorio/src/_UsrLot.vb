@@ -454,13 +454,13 @@ Partial Public MustInherit Class _UsrLot
 		''' <summary>
 		''' Positions the cursor by stepping from the first row. Index 3 means Rewind and then three
 		''' MoveNext calls, so the cursor lands on the fourth row. Zero or a negative index stays on
-		''' the first row. An index at or beyond RowCount steps RowCount times, past the last row.
+		''' the first row. An index at or beyond RowCount steps RowCount - 1 times, to the last row.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)  
 			Dim i As Integer
 			If Index >= Me.RowCount Then
 				Me.Rewind()
-				For i = 0 To Me.RowCount - 1
+				For i = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 			ElseIf Index <= 0 Then 

@@ -297,7 +297,8 @@ Public MustInherit Class _UsrPermCopia
     ''' <summary>
     ''' Positions the cursor on a zero-based Index by rewinding and stepping forward. Index 2
     ''' gives Rewind plus two MoveNext, landing on the third row. Index 0 or less gives the
-    ''' first row. An Index at or past RowCount steps RowCount times, ending past the last row.
+    ''' first row. An Index at or past RowCount steps RowCount - 1 times, ending on the last
+    ''' row.
     ''' </summary>
     Public Sub Item(Index As Int32)
 
@@ -306,7 +307,7 @@ Public MustInherit Class _UsrPermCopia
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -841,11 +841,11 @@ cmd.Parameters.Append( _UsrPermEmailCorporativo.Parameters.UsrCad_upec)
         Dim i As Integer
 
         ' The index is clamped. Index <= 0 lands on the first row. Index >= RowCount moves
-        ' RowCount times from the first row, which leaves the cursor past the last row.
+        ' RowCount - 1 times from the first row, which leaves the cursor on the last row.
         ' Example: Index 2 gives Rewind plus two MoveNext calls, which is the third row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount-1
+            For i = 0 To MyBase.RowCount-2
                 MyBase.MoveNext()
             Next
         Elseif Index <= 0  then

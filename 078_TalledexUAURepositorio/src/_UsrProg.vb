@@ -999,13 +999,13 @@ End Class
 
     Public Sub Item(ByVal Index as Integer)
 
-    ' An index at or past RowCount steps through every row and leaves the cursor past the last one
-    ' (EOF). With 3 rows, Item(5) ends at EOF.
+    ' An index at or past RowCount steps through every row and leaves the cursor on the last row.
+    ' With 3 rows, Item(5) ends on the last row.
     If Index >= MyBase.RowCount then
         MyBase.Rewind()    
 
         Dim i as Integer
-        For i = 0 To MyBase.RowCount - 1
+        For i = 0 To MyBase.RowCount - 2
             MyBase.MoveNext()
         Next i
         Return

@@ -595,20 +595,20 @@ Public MustInherit Class _UsuarioEmail
 
     ''' <summary>
     ''' Positions the cursor on row Index (zero-based) by rewinding and stepping forward. With
-    ''' RowCount 5: Index 2 makes two moves and lands on the third row. Index 5 or more makes five
-    ''' moves and ends past the last row. Index 0 or a negative value stays on the first row.
+    ''' RowCount 5: Index 2 makes two moves and lands on the third row. Index 5 or more makes four
+    ''' moves and ends on the last row. Index 0 or a negative value stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         Dim i As Integer
 
-        ' An out-of-range index is not rejected; the cursor simply ends after the last row. When
+        ' An out-of-range index is not rejected; the cursor simply ends on the last row. When
         ' RowCount is 0 the loop body never runs.
         If Index >= Me.RowCount Then
 
             Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
 

@@ -247,12 +247,13 @@ Public MustInherit Class _UsuarioMobile
 
 	Public Sub Item(ByVal Index As Integer) 
 	
-		' An index at or past RowCount moves RowCount steps from the first row, past the last one.
+		' An index at or past RowCount moves RowCount - 1 steps from the first row, to the last
+		' row.
 		' Zero or a negative index stays on the first row. Index 2 rewinds and moves twice,
 		' reaching the third row.
 		If (Index >= Me.RowCount) Then
 			me.Rewind()
-			For i As Integer = 0 To Me.RowCount -1 
+			For i As Integer = 0 To Me.RowCount -2 
 				me.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

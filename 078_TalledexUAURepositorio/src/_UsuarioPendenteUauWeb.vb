@@ -600,7 +600,7 @@ Public MustInherit Class _UsuarioPendenteUauWeb
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Exit Sub

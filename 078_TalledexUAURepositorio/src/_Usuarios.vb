@@ -2328,9 +2328,9 @@ Public MustInherit Class _Usuarios
 	
 	''' <summary>
 	''' Moves the cursor by rewinding and stepping forward, so cost grows with Index. Index zero or
-	''' below lands on the first row. Index at or past RowCount steps RowCount times, which leaves
-	''' the cursor past the last row. For example, with 3 rows Item(2) moves twice to the third row,
-	''' and Item(5) moves three times to EOF.
+	''' below lands on the first row. Index at or past RowCount steps RowCount - 1 times, which
+	''' leaves the cursor on the last row. For example, with 3 rows Item(2) moves twice to the third
+	''' row, and Item(5) moves twice to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As integer
@@ -2339,7 +2339,7 @@ Public MustInherit Class _Usuarios
 			' Rewind must come first because MoveNext only counts forward from the current
 			' position.
 			MyBase.Rewind()
-			For i = 0 to MyBase.RowCount - 1
+			For i = 0 to MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next		
 			exit sub

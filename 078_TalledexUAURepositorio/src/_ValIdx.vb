@@ -940,11 +940,11 @@ Public MustInherit Class _ValIdx
         Dim j As Integer
         Dim i As Integer
 
-        ' An Index at or past RowCount steps RowCount times from the start, leaving the cursor
-        ' after the last row (EOF) instead of raising an error.
+        ' An Index at or past RowCount steps RowCount - 1 times from the start, leaving the
+        ' cursor on the last row instead of raising an error.
         If (Index >= RowCount) Then
             Rewind
-            For i = 0 To  RowCount - 1
+            For i = 0 To  RowCount - 2
                 MoveNext()
             Next i
             Return

@@ -803,12 +803,12 @@ Public MustInherit Class _ValIdxHistorico
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward. Index 0 or below stays on the first
 	''' row. Index 3 takes three steps and lands on the fourth row. Any index at or above RowCount
-	''' takes RowCount steps, e.g. 5 steps with 5 rows.
+	''' takes RowCount - 1 steps, e.g. 4 steps with 5 rows.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For I As Integer = 0 To MyBase.RowCount - 1
+			For I As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <=0 then

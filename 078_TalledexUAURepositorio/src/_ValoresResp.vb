@@ -889,12 +889,13 @@ Public MustInherit Class _ValoresResp
 	''' Moves the cursor to the zero-based row Index by rewinding and stepping forward Index
 	''' times; for example, Index 2 on a five-row set rewinds and calls MoveNext twice to land
 	''' on the third row. An Index of zero or less stays on the first row, and an Index at or
-	''' beyond RowCount steps once per row, leaving the cursor past the last row.
+	''' beyond RowCount steps once per row after the first, leaving the cursor on the last
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 		 If Index >= Me.RowCount Then
                Me.Rewind()
-               For i As Integer = 0 To Me.RowCount - 1
+               For i As Integer = 0 To Me.RowCount - 2
                    Me.MoveNext()
                Next
            Else If Index <= 0 Then

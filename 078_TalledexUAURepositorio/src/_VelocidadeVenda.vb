@@ -580,13 +580,13 @@ Public MustInherit Class _VelocidadeVenda
     ''' Puts the cursor on the zero-based row Index by rewinding and stepping forward, so each
     ''' call costs up to Index moves. Index 0 or below lands on the first row. Index 3 makes
     ''' three MoveNext calls and lands on the fourth row. Index at or above RowCount steps once
-    ''' per row, leaving the cursor past the last row.
+    ''' per row after the first, leaving the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If Index >= RowCount Then
             MyBase.Rewind()
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

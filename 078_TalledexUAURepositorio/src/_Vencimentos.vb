@@ -994,12 +994,12 @@ Public MustInherit Class _Vencimentos
 	''' two MoveNext calls.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
-		' An Index at or past RowCount steps RowCount times from the first row, leaving the
-		' cursor one step past the last row.
+		' An Index at or past RowCount steps RowCount - 1 times from the first row, leaving
+		' the cursor on the last row.
 		If (Index >= Me.RowCount) Then
 		
 			Me.Rewind()
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		

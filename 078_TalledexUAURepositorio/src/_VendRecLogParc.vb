@@ -1770,16 +1770,16 @@ Private _aggregateClause As AggregateClause = Nothing
 
     ''' <summary>
     ''' Moves the cursor by rewinding and then stepping forward, so the cost grows with Index.
-    ''' An Index equal to RowCount or larger leaves the cursor past the last row. Zero or a
+    ''' An Index equal to RowCount or larger leaves the cursor on the last row. Zero or a
     ''' negative Index lands on the first row. Example: with 5 rows, Item(2) steps twice and
-    ''' stops on the third row, while Item(9) steps five times and stops after the fifth. With
-    ''' no rows loaded, only Rewind runs.
+    ''' stops on the third row, while Item(9) steps four times and stops on the fifth. With no
+    ''' rows loaded, only Rewind runs.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

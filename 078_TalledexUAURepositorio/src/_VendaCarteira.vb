@@ -2643,12 +2643,12 @@ Public MustInherit Class _VendaCarteira
 	''' Moves the cursor to a 0-based row index by rewinding and stepping forward, so the cost
 	''' grows with Index. For example, Index 3 gives a Rewind and then three MoveNext calls,
 	''' landing on the fourth row. A zero or negative index lands on the first row. An index at
-	''' or beyond RowCount steps RowCount times, which leaves the cursor past the last row.
+	''' or beyond RowCount steps RowCount - 1 times, which leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

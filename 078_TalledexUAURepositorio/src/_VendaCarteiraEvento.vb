@@ -725,15 +725,15 @@ MustInherit Public Class _VendaCarteiraEvento
 
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost grows
-    ''' with Index. An index at or past RowCount leaves the cursor past the last row. Zero or a
+    ''' with Index. An index at or past RowCount leaves the cursor on the last row. Zero or a
     ''' negative index leaves it on the first row. With 3 rows, Item(2) rewinds and steps twice to
-    ''' the third row, and Item(5) steps three times and ends at EOF.
+    ''' the third row, and Item(5) steps twice and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2230,13 +2230,13 @@ Public Overridable Property s_PercentualJuros_vcf As String
 	''' <summary>
 	''' Positions the current row by rewinding and stepping forward, so the cost grows with
 	''' Index. Index 3 rewinds and calls MoveNext three times, landing on the fourth row. Zero
-	''' or any negative value lands on the first row. Index &gt;= RowCount steps past the last
-	''' row and leaves the view at EOF.
+	''' or any negative value lands on the first row. Index &gt;= RowCount steps to the last
+	''' row.
 	''' </summary>
 	Public Overloads Sub Item(ByVal Index As Integer)
 		If Index >= RowCount Then
 			Me.Rewind()
-			For I As Integer = 0 To RowCount - 1
+			For I As Integer = 0 To RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -924,12 +924,12 @@ End Property
 	''' Posiciona o registro corrente em uma dada posição
 	''' </summary>
     Public Sub Item(Index As Integer)
-        ' If the index is past the end, the cursor moves RowCount times from the first row, which
-        ' is one step past the last row. With 3 rows and an index of 5, it makes 3 moves.
+        ' If the index is past the end, the cursor moves RowCount - 1 times from the first row,
+        ' which reaches the last row. With 3 rows and an index of 5, it makes 2 moves.
         If Index >= RowCount Then
             Rewind()
             ' The loop variable is inferred as Integer, so Option Infer must stay on.
-            For loopCount = 0 To RowCount - 1
+            For loopCount = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

@@ -301,13 +301,13 @@ Partial Public MustInherit Class _VendaCarteiraParcela
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index.
 	''' Index 3 takes three MoveNext calls and lands on the fourth row. Index 0 or below stays
-	''' on the first row. Index equal to or above RowCount steps past the last row.
+	''' on the first row. Index equal to or above RowCount steps to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

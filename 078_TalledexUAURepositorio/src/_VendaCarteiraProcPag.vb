@@ -2393,15 +2393,15 @@ Public MustInherit Class _VendaCarteiraProcPag
 	''' <summary>
 	''' Positions the cursor by zero-based index by rewinding and stepping forward, so the cost
 	''' grows with Index. An Index of 3 gives Rewind and three MoveNext calls, which lands on the
-	''' fourth row. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps past the last
+	''' fourth row. Index &lt;= 0 lands on the first row. Index &gt;= RowCount steps to the last
 	''' row.
 	''' </summary>
 	public sub Item(ByVal Index As Integer)
-		' For an out-of-range index the loop moves RowCount times from the start, which leaves the
-		' cursor after the last row instead of raising an error.
+		' For an out-of-range index the loop moves RowCount - 1 times from the start, which leaves
+		' the cursor on the last row instead of raising an error.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i as Integer = 0 To MyBase.RowCount - 1
+			For i as Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		Else

@@ -316,14 +316,14 @@ Partial Public MustInherit Class _VendaCarteiraReceberRecebida
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so the index is zero-based. For
 	''' example, Index 3 takes three MoveNext calls and lands on the fourth row. Index 0 or any
-	''' negative value goes to the first row. An index at or beyond RowCount moves past the last
+	''' negative value goes to the first row. An index at or beyond RowCount moves to the last
 	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
         If (Index >= MyBase.RowCount) Then
 			MyBase.Rewind()
 			Dim y As Integer
-			For y = 0 To RowCount - 1
+			For y = 0 To RowCount - 2
 				MyBase.MoveNext
 			Next			
 			Exit Sub

@@ -986,13 +986,13 @@ Public Overridable Property Id_vcv As Integer
 ''' <summary>
 ''' Moves the cursor by rewinding and stepping forward, not by seeking. Index 2 gives two
 ''' MoveNext calls and lands on the third row. Index 0 or less stays on the first row. An index
-''' at or above RowCount steps RowCount times, for example three moves for three rows.
+''' at or above RowCount steps RowCount - 1 times, for example two moves for three rows.
 ''' </summary>
 Public Sub Item(ByVal Index as Integer)
 Dim i As Integer
 If Index >= RowCount Then
 Me.Rewind()
-For i = 0 to RowCount -1
+For i = 0 to RowCount -2
 Me.MoveNext()
 Next
 ElseIf Index <= 0 Then

@@ -619,12 +619,12 @@ Public MustInherit Class _VendaClienteHist
 	''' </summary>
 	''' <param name="Index">Número do registro através do qual a entidade será posicionada</param>
 	Public Sub Item(Index As Int32)
-		' An index at or past RowCount moves RowCount times from the first row, leaving the
-		' cursor past the last row. With 5 rows, Item(7) ends beyond row 4.
+		' An index at or past RowCount moves RowCount - 1 times from the first row, leaving
+		' the cursor on the last row. With 5 rows, Item(7) ends on row 4.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For i As Int32 = 0 To MyBase.RowCount - 1
+			For i As Int32 = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 		ElseIf Index <= 0 Then

@@ -934,13 +934,13 @@ Public MustInherit Class _VendaClientes
 
 	Public Sub Item(Index As Integer)
 
-		' Example with 3 rows: an Index of 3 or more runs three MoveNext calls from the first row,
-		' leaving the cursor past the last row (EOF). An Index of 0 or less leaves it on the first
-		' row. An Index of 2 lands on the third row.
+		' Example with 3 rows: an Index of 3 or more runs two MoveNext calls from the first row,
+		' leaving the cursor on the last row. An Index of 0 or less leaves it on the first row. An
+		' Index of 2 lands on the third row.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For i As Integer = 0 To Me.RowCount - 1
+			For i As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 

@@ -1375,11 +1375,11 @@ Public MustInherit Class _VendaDescontoImposto
 		''' </summary>
 		Public Sub Item(Index As Integer)
 			Dim i As Integer 
-			' An index at or past RowCount moves RowCount steps from the first row, which leaves
-			' the cursor one past the last row. With 5 rows, Item(7) calls MoveNext 5 times.
+			' An index at or past RowCount moves RowCount - 1 steps from the first row, which
+			' leaves the cursor on the last row. With 5 rows, Item(7) calls MoveNext 4 times.
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1				
+				For i = 0 To MyBase.RowCount - 2				
 					MyBase.MoveNext()
 				Next i
 			Else

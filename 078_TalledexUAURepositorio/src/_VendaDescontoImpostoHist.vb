@@ -1432,11 +1432,11 @@ Public MustInherit Class _VendaDescontoImpostoHist
     End Function
 
     Public Sub Item(Index as Integer)
-        ' An Index at or beyond RowCount walks RowCount steps from the first row, which ends past
-        ' the last row. For example, with 5 rows, Index 7 makes five MoveNext calls.
+        ' An Index at or beyond RowCount walks RowCount - 1 steps from the first row, which ends
+        ' on the last row. For example, with 5 rows, Index 7 makes four MoveNext calls.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For counter As Integer = 0 To Me.RowCount - 1
+            For counter As Integer = 0 To Me.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -84,11 +84,12 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
     Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An index at or past RowCount moves one step per row from the first row, which leaves the
-		' cursor past the last row. Example: RowCount 5 and Index 7 make 5 moves, ending at EOF.
+		' An index at or past RowCount moves one step per row after the first, which leaves the
+		' cursor on the last row. Example: RowCount 5 and Index 7 make 4 moves, ending on the last
+		' row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

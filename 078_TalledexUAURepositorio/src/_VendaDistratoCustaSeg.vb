@@ -468,11 +468,11 @@ Public MustInherit Class _VendaDistratoCustaSeg
 
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An Index at or past RowCount moves RowCount steps from the start, one step beyond the
-		' last row. For example, RowCount 5 and Index 7 gives five moves.
+		' An Index at or past RowCount moves RowCount - 1 steps from the start, to the last
+		' row. For example, RowCount 5 and Index 7 gives four moves.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

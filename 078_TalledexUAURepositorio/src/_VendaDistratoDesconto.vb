@@ -506,12 +506,12 @@ Public MustInherit Class _VendaDistratoDesconto
 
 	<System.Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Design", "CA1021")>
 	Public Sub Item(ByVal Index As Integer)
-		' An index at or past RowCount rewinds and then steps RowCount times, which leaves the
-		' cursor past the last row (EOF). With three rows, Item(3) and Item(7) both end at
-		' EOF.
+		' An index at or past RowCount rewinds and then steps RowCount - 1 times, which leaves
+		' the cursor on the last row. With three rows, Item(3) and Item(7) both end on the
+		' last row.
 		If Index >= RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -590,15 +590,15 @@ Public MustInherit Class _VendaDistratoItens
 	
 	''' <summary>
 	''' Rewinds, then steps forward to the zero-based row Index. An Index of 0 or below stays on the
-	''' first row. An Index equal to or above RowCount takes RowCount steps and ends past the last
-	''' row. With RowCount 3, Index 2 takes two steps to the third row, and Index 5 takes three
-	''' steps to EOF.
+	''' first row. An Index equal to or above RowCount takes RowCount - 1 steps and ends on the last
+	''' row. With RowCount 3, Index 2 takes two steps to the third row, and Index 5 takes two steps
+	''' to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -649,15 +649,15 @@ Public MustInherit Class _VendaDistratoParc
     ''' <summary>
     ''' Moves the cursor to the row at a zero-based position by rewinding and stepping forward.
     ''' An index of 0 or less stays on the first row. An index at or past RowCount steps
-    ''' RowCount times, which leaves the cursor past the last row. For example, Index 2 with 5
-    ''' rows ends on the third row, and Index 7 ends past the fifth.
+    ''' RowCount - 1 times, which leaves the cursor on the last row. For example, Index 2 with
+    ''' 5 rows ends on the third row, and Index 7 ends on the fifth.
     ''' </summary>
     Public Sub Item(ByVal [Index] As Integer)
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
             Dim i As Integer
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -431,14 +431,14 @@ Public MustInherit Class _VendaDistratoParcPgto
     ''' </summary>
     Public Sub Item([Index] As Integer)
 
-        ' An Index at or beyond RowCount steps forward as many times as there are rows, which
-        ' leaves the cursor past the last row rather than on it.
+        ' An Index at or beyond RowCount steps forward one time fewer than there are rows,
+        ' which leaves the cursor on the last row.
         If [Index] >= Me.RowCount Then
 
             Me.Rewind()
 
             'Loop "RowCount"
-            For count As Integer = 0 To Me.RowCount - 1
+            For count As Integer = 0 To Me.RowCount - 2
 
                 Me.MoveNext()
             Next

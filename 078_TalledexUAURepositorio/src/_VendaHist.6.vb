@@ -127,11 +127,11 @@ Partial Public MustInherit Class _VendaHist
         Dim i As Integer
 
         ' Item does not jump to a row: it rewinds and calls MoveNext once per step, so the cost
-        ' grows with Index. An Index at or above RowCount takes RowCount steps, e.g. RowCount 5
-        ' and Index 7 gives 5 calls.
+        ' grows with Index. An Index at or above RowCount takes RowCount - 1 steps, e.g.
+        ' RowCount 5 and Index 7 gives 4 calls.
         If Index >= RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1373,9 +1373,9 @@ Public MustInherit Class _VendaImposto
 
     ''' <summary>
     ''' Moves the cursor to a zero-based row by rewinding and stepping forward Index times, so the
-    ''' cost grows with Index. With RowCount = 3, Index = 2 ends on the third row. Index = 5 steps 3
-    ''' times and ends past the last row. Index &lt;= 0 stays on the first row. With no rows, Index
-    ''' 0 takes the first branch, the loop runs from 0 to -1 with no steps, and only Rewind happens.
+    ''' cost grows with Index. With RowCount = 3, Index = 2 ends on the third row. Index = 5 steps 2
+    ''' times and ends on the last row. Index &lt;= 0 stays on the first row. With no rows, Index 0
+    ''' takes the first branch, the loop runs from 0 to -2 with no steps, and only Rewind happens.
     ''' </summary>
     Public Sub Item(ByVal Index as Int32)
 
@@ -1384,7 +1384,7 @@ Public MustInherit Class _VendaImposto
         If Index >= Me.RowCount Then
 
             Me.Rewind()
-            For I=0 To Me.RowCount-1 
+            For I=0 To Me.RowCount-2 
                 Me.MoveNext()
             Next
 

@@ -452,11 +452,11 @@ Inherits SqlClientEntity
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' Any Index at or past RowCount steps once per row, which leaves the cursor after the last
-        ' row rather than on it.
+        ' Any Index at or past RowCount steps once per row after the first, which leaves the
+        ' cursor on the last row.
         If Index >= Me.RowCount Then
             Rewind()
-            For i = 0 To (Me.RowCount - 1)
+            For i = 0 To (Me.RowCount - 2)
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -1223,12 +1223,13 @@ Public MustInherit Class _VendaPlanejParametro
 	Public Sub Item(Index As Integer) 
 		 Dim adonetIndex As Integer
 
-		 ' An Index at or past RowCount steps RowCount times and leaves the cursor past the
-		 ' last row. Example: RowCount 5 and Index 7 give five MoveNext calls and end at EOF.
+		 ' An Index at or past RowCount steps RowCount - 1 times and leaves the cursor on the
+		 ' last row. Example: RowCount 5 and Index 7 give four MoveNext calls and end on the
+		 ' last row.
 		 If Index >= Me.RowCount Then
 			Me.Rewind()
 
-			For adonetIndex = 0 to Me.RowCount - 1
+			For adonetIndex = 0 to Me.RowCount - 2
 				Me.MoveNext()
 			Next 
 

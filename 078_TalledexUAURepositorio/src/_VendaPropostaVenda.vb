@@ -908,11 +908,11 @@ Public MustInherit Class _VendaPropostaVenda
 	End Function
 
            Public Sub Item(ByVal Index As Integer)
-               ' Any index at or past RowCount moves through every row, leaving the cursor past
-               ' the last one. For example, with 3 rows, Index 5 makes 3 MoveNext calls.
+               ' Any index at or past RowCount moves through every row, leaving the cursor on
+               ' the last row. For example, with 3 rows, Index 5 makes 2 MoveNext calls.
                If Index >= MyBase.RowCount Then
                    MyBase.Rewind()
-                   For i As Integer = 0 To MyBase.RowCount - 1
+                   For i As Integer = 0 To MyBase.RowCount - 2
                        MyBase.MoveNext()
                    Next
                ElseIf Index <= 0 Then

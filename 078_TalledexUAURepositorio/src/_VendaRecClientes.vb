@@ -769,14 +769,14 @@ Public MustInherit Class _VendaRecClientes
     ''' <summary>
     ''' Moves the cursor by rewinding and then stepping forward, so the cost grows with the index.
     ''' An Index of 0 or less gives the first row. An Index of 2 gives the third row after two
-    ''' MoveNext calls. An index at or past RowCount, for example 5 with 3 rows, makes RowCount
-    ''' calls and leaves the cursor past the last row.
+    ''' MoveNext calls. An index at or past RowCount, for example 5 with 3 rows, makes
+    ''' RowCount - 1 calls and leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal [Index] As Integer)
         Dim i As Integer
         If [Index] >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

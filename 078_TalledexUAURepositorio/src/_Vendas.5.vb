@@ -328,11 +328,11 @@ Partial Public MustInherit Class _Vendas
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' An index at or beyond RowCount steps RowCount times, which moves past the last row
-        ' rather than onto it.
+        ' An index at or beyond RowCount steps RowCount - 1 times, which moves to the last
+        ' row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

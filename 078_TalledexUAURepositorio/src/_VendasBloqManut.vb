@@ -313,11 +313,11 @@ Public MustInherit Class _VendasBloqManut
     End Function
 
     Public Sub Item(ByVal Index As Integer)
-        ' Any index at or past the end moves the cursor past the last row. RowCount calls to
-        ' MoveNext from the first row leave it at EOF.
+        ' Any index at or past the end moves the cursor to the last row. RowCount - 1 calls
+        ' to MoveNext from the first row leave it on the last row.
         If (Index >= MyBase.RowCount) Then
             Me.Rewind()
-            For i As Integer = 0 To (MyBase.RowCount - 1)
+            For i As Integer = 0 To (MyBase.RowCount - 2)
                 MyBase.MoveNext()
             Next
             Return

@@ -422,14 +422,14 @@ Dim _aggregateClause As AggregateClause = Nothing
    
    ''' <summary>
    ''' Moves the cursor to the zero-based row Index by rewinding and then stepping forward. An
-   ''' Index of 0 or less stops on the first row. An Index of RowCount or more steps past every
-   ''' row.
+   ''' Index of 0 or less stops on the first row. An Index of RowCount or more steps to the
+   ''' last row.
    ''' </summary>
    Public Sub Item(Index As Integer )
        Dim i As Integer
        If Index >= MyBase.RowCount Then
            MyBase.Rewind()
-           For i = 0 To MyBase.RowCount - 1
+           For i = 0 To MyBase.RowCount - 2
                MyBase.MoveNext()
            Next
            Return

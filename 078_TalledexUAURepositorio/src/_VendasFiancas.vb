@@ -1186,13 +1186,13 @@ Public MustInherit Class _VendasFiancas
 #Region "Access Methods by Index"
     Public Sub Item(ByVal Index As Integer)
 
-        ' Index is clamped. At or past RowCount the cursor ends past the last row (EOF); at or
-        ' below zero it sits on the first row. With RowCount 5, Index 3 lands on the fourth row
-        ' and Index 7 lands on EOF. Each call rewinds and steps forward, so the cost grows with
-        ' Index.
+        ' Index is clamped. At or past RowCount the cursor ends on the last row; at or below
+        ' zero it sits on the first row. With RowCount 5, Index 3 lands on the fourth row and
+        ' Index 7 lands on the last row. Each call rewinds and steps forward, so the cost grows
+        ' with Index.
         If Index >= RowCount Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

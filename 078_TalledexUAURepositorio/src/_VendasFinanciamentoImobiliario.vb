@@ -768,13 +768,13 @@ Public MustInherit Class _VendasFinanciamentoImobiliario
 	''' <summary>
 	''' Positions are zero-based. For example, with RowCount = 3: Index 0 or any negative value goes
 	''' to the first row, Index 2 makes two MoveNext calls and lands on the third row, and Index 5
-	''' makes three MoveNext calls and leaves the cursor at EOF.
+	''' makes two MoveNext calls and leaves the cursor on the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= RowCount Then
 			Rewind()
-			For i = 0 To RowCount - 1
+			For i = 0 To RowCount - 2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then

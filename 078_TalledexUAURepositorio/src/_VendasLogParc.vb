@@ -2145,13 +2145,13 @@ Public MustInherit Class _VendasLogParc
 	''' <summary>
 	''' Positions the cursor by zero-based index, always rewinding and stepping forward, so
 	''' every call is linear in Index. Index 0 or less stays on the first row. Index 2 rewinds
-	''' and steps twice, landing on the third row. An Index of RowCount or more steps RowCount
-	''' times, one step past the last row.
+	''' and steps twice, landing on the third row. An Index of RowCount or more steps
+	''' RowCount - 1 times, to the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1
+			For i As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()				
 			Next				
 		ElseIf Index <= 0 Then

@@ -2826,15 +2826,15 @@ Public MustInherit Class _VendasLogParcHist
     ''' Positions the cursor by walking forward from the first row, so the cost grows with
     ''' Index. For example, Index 2 rewinds and moves twice, landing on the row at zero-based
     ''' position 2. Zero and negative values leave the cursor on the first row. Any value at or
-    ''' above RowCount moves RowCount times and ends one step past the last row, not on it.
+    ''' above RowCount moves RowCount - 1 times and ends on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
-        ' With RowCount 3 and Index 7, the loop runs 3 times from the first row, so the cursor
-        ' ends beyond position 2 instead of being clamped to it.
+        ' With RowCount 3 and Index 7, the loop runs 2 times from the first row, so the cursor
+        ' is clamped to position 2.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

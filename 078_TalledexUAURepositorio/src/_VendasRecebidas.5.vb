@@ -503,13 +503,12 @@ Partial Public MustInherit Class _VendasRecebidas
     ''' first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or beyond RowCount does not stop on the last row. It steps RowCount
-        ' times from the start, one step more than reaching the last row needs. For example,
-        ' RowCount 3 and Index 5 give three MoveNext calls.
+        ' An Index at or beyond RowCount stops on the last row. It steps RowCount - 1 times
+        ' from the start. For example, RowCount 3 and Index 5 give two MoveNext calls.
         If Index >= RowCount Then
             Rewind()
             ' With RowCount 0 the loop runs no times, so the call ends after Rewind.
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         Else

@@ -580,11 +580,11 @@ Public MustInherit Class _VendasSeguro
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 
-		' An Index at or past RowCount steps RowCount times, leaving the cursor beyond the
+		' An Index at or past RowCount steps RowCount - 1 times, leaving the cursor on the
 		' last row instead of raising an error.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For index2 As Integer = 0 To MyBase.RowCount - 1
+			For index2 As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -614,13 +614,13 @@ Public MustInherit Class _VendasSeguroHist
 
 	Public Sub Item(ByVal Index As Integer)
 		Dim _Index As Integer
-		' An Index at or past RowCount does RowCount moves from the start. Negative values and
-		' zero are handled by the next branch.
+		' An Index at or past RowCount does RowCount - 1 moves from the start. Negative values
+		' and zero are handled by the next branch.
 		If Index >= Me.RowCount Then
 			'quando a linha por peramentro é maior que o total de linhas
 			'toda as linhas são passadas e a ultima e colocada no current row
 			Me.Rewind()
-			For _Index = 0 To Me.RowCount-1
+			For _Index = 0 To Me.RowCount-2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

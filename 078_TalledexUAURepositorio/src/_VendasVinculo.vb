@@ -437,15 +437,15 @@ Public MustInherit Class _VendasVinculo
 	''' <summary>
 	''' Positions the cursor by rewinding and stepping forward, so every call costs up to RowCount
 	''' moves. With RowCount 5, Index 2 makes two moves and lands on the third row. Index 5 or more
-	''' makes five moves, ending past the last row. Zero or a negative index leaves the cursor on
-	''' the first row.
+	''' makes four moves, ending on the last row. Zero or a negative index leaves the cursor on the
+	''' first row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 	 
  		If Index >= Me.Rowcount Then
 			Dim k as Integer
 			Me.Rewind()
-			For k = 0 to Me.RowCount - 1
+			For k = 0 to Me.RowCount - 2
 			    Me.MoveNext()
 			Next 
 		ElseIf Index > 0 Then

@@ -1123,14 +1123,14 @@ Public MustInherit Class _VincAdiantMedicao
 	''' <summary>
 	''' Positions the cursor on row Index, counting from 0 after a rewind. For example, Index 2
 	''' rewinds and moves twice, landing on the third row. An Index at or beyond RowCount moves
-	''' RowCount times, which passes the last row.
+	''' RowCount - 1 times, which reaches the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 	
 		Dim i As Integer
 		If Index >= Me.RowCount() Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount() - 1
+			For i = 0 To Me.RowCount() - 2
 				Me.MoveNext()
 			Next
 			Return

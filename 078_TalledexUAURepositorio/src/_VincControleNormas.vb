@@ -326,12 +326,12 @@ Public MustInherit Class _VincControleNormas
 	
 	Public Sub Item(ByVal Index As Integer)
 		
-		' An index at or past RowCount steps from the first row RowCount times, which leaves
-		' the cursor past the last row (EOF).
+		' An index at or past RowCount steps from the first row RowCount - 1 times, which
+		' leaves the cursor on the last row.
 		If Index >= Me.RowCount Then
 			
 			Me.Rewind()
-			For idx As Integer = 0 To Me.RowCount - 1
+			For idx As Integer = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 			

@@ -371,14 +371,14 @@ Public MustInherit Class _VincDesViab
 
 	''' <summary>
 	''' Positions the recordset by counting MoveNext calls from the first row. For RowCount 3, Index
-	''' 2 moves twice and lands on the third row. Index 5 moves three times, past the last row. Zero
-	''' or a negative index stays on the first row.
+	''' 2 moves twice and lands on the third row. Index 5 moves twice, to the last row. Zero or a
+	''' negative index stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For i = 0 To Me.RowCount - 1
+			For i = 0 To Me.RowCount - 2
 				Me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -326,15 +326,15 @@ Public MustInherit Class _VincProcVend
 
 	''' <summary>
 	''' Positions the cursor by counting MoveNext calls from the first row. An Index of zero or less
-	''' stays on the first row. An Index at or beyond RowCount moves RowCount times, past the last
-	''' row. For example, with RowCount = 3, Index 1 lands on the second row and Index 5 makes three
+	''' stays on the first row. An Index at or beyond RowCount moves RowCount - 1 times, to the last
+	''' row. For example, with RowCount = 3, Index 1 lands on the second row and Index 5 makes two
 	''' moves.
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -893,11 +893,11 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
     ''' makes two moves and lands on the third row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An index at or beyond RowCount makes RowCount moves from the first row, which leaves
-        ' the cursor after the last row.
+        ' An index at or beyond RowCount makes RowCount - 1 moves from the first row, which
+        ' leaves the cursor on the last row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i As Integer = 0 To MyBase.RowCount - 1
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
             Return

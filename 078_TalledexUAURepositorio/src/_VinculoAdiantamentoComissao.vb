@@ -1194,11 +1194,11 @@ Public MustInherit Class _VinculoAdiantamentoComissao
 	''' </summary>
 	Public Sub Item(Index As Integer)
 
-		' An Index at or beyond RowCount moves once per row from the start, which leaves the
-		' cursor after the last row rather than on it.
+		' An Index at or beyond RowCount moves once per row after the first, which leaves
+		' the cursor on the last row.
 		If Index >= RowCount Then
 			Rewind()
-			For i As Integer = 0 To RowCount - 1
+			For i As Integer = 0 To RowCount - 2
 				MoveNext()
 			Next
 			Exit Sub

@@ -184,13 +184,13 @@ Public MustInherit Class _VinculoCategoriaWorkFlow
 
     Public Sub Item(Index As Integer)
         Dim iXlow As Integer
-        ' Any index at or past the end advances RowCount times from the rewound position, the
-        ' same count that Index = RowCount would give. Zero or a negative index leaves the
-        ' first position. For example, Index 3 with 5 rows moves three times, to the fourth
-        ' row.
+        ' Any index at or past the end advances RowCount - 1 times from the rewound position,
+        ' the same count that Index = RowCount would give. Zero or a negative index leaves
+        ' the first position. For example, Index 3 with 5 rows moves three times, to the
+        ' fourth row.
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For iXlow = 0 To MyBase.RowCount - 1
+            For iXlow = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         Else

@@ -1188,7 +1188,7 @@ Public MustInherit Class _VinculoEstoqueSIMob
     ''' <summary>
     ''' Moves the cursor by rewinding and stepping forward, counting from zero. Index 0 or below
     ''' gives the first row. Index 2 steps twice and lands on the third row. Any Index at or
-    ''' past RowCount steps RowCount times and leaves the cursor past the last row.
+    ''' past RowCount steps RowCount - 1 times and leaves the cursor on the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         ' This check runs before the lower bound. With RowCount 0, every Index (including 0)
@@ -1198,7 +1198,7 @@ Public MustInherit Class _VinculoEstoqueSIMob
 
             Dim i As Integer
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next i
         

@@ -1045,13 +1045,13 @@ Public MustInherit Class _VinculoNotaVenda
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. With 5
     ''' rows, Index 3 takes three MoveNext calls and lands on the fourth row. Index 0 or a
-    ''' negative index stays on the first row. Index of RowCount or more steps past the last
-    ''' row, to EOF.
+    ''' negative index stays on the first row. Index of RowCount or more steps to the last
+    ''' row.
     ''' </summary>
     Public Sub Item(Index As Integer)
         If (Index >= RowCount) Then
             Rewind()
-            For i As Integer = 0 To RowCount - 1
+            For i As Integer = 0 To RowCount - 2
                 Me.MoveNext()
             Next i
         Else

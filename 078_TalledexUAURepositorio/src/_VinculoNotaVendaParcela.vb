@@ -1523,9 +1523,9 @@ Public MustInherit Class _VinculoNotaVendaParcela
 
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
-    ''' of 0 or below stays on the first row. An Index at or beyond RowCount steps RowCount
-    ''' times and ends past the last row. With RowCount 5, Index 2 lands on the third row and
-    ''' Index 7 ends past the fifth.
+    ''' of 0 or below stays on the first row. An Index at or beyond RowCount steps RowCount - 1
+    ''' times and ends on the last row. With RowCount 5, Index 2 lands on the third row and
+    ''' Index 7 ends on the fifth.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
@@ -1533,7 +1533,7 @@ Public MustInherit Class _VinculoNotaVendaParcela
 
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
 

@@ -530,12 +530,11 @@ Public MustInherit Class _VinculoNotaVendaParcelaHist
     ''' Posiciona a tabela de dados em uma linha específica
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
-        ' An Index at or past RowCount moves one step past the last row, which leaves the
-        ' recordset at EOF. For example, with 3 rows and Index 5, there are three MoveNext
-        ' calls from the first row.
+        ' An Index at or past RowCount moves to the last row. For example, with 3 rows and
+        ' Index 5, there are two MoveNext calls from the first row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then

@@ -2271,12 +2271,12 @@ Public MustInherit Class _VinculoRecebePgtoDivAcompContratoVenda
 
     Public Sub Item(ByVal Index As Integer)
         Dim x As Integer
-        ' Index is zero-based. An Index at or past RowCount rewinds and steps RowCount times,
-        ' leaving the cursor past the last row. An Index of 0 or less leaves it on the first row.
+        ' Index is zero-based. An Index at or past RowCount rewinds and steps RowCount - 1 times,
+        ' leaving the cursor on the last row. An Index of 0 or less leaves it on the first row.
         ' With RowCount 5 and Index 2, Rewind and two MoveNext calls stop on the third row.
         If Index >= RowCount Then
             Rewind()
-            For x = 0 To RowCount - 1
+            For x = 0 To RowCount - 2
                 MoveNext()
             Next
             Exit Sub

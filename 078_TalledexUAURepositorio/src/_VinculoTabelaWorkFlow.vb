@@ -234,14 +234,14 @@ Public MustInherit Class _VinculoTabelaWorkFlow
     ' Navega pela colecao de linhas usando indices.
     '
     Public Sub Item(ByVal Index As Integer)
-        ' Any index at or past RowCount rewinds and then steps RowCount times, which leaves
-        ' the cursor past the last row. An index of 0 or below stays on the first row.
+        ' Any index at or past RowCount rewinds and then steps RowCount - 1 times, which
+        ' leaves the cursor on the last row. An index of 0 or below stays on the first row.
         ' Otherwise the cursor moves Index times from the first row, so Index 2 lands on the
         ' third row. The cost grows with the index.
         If Index >= Me.RowCount Then
             Me.Rewind()
 
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

@@ -626,11 +626,11 @@ Public MustInherit Class _VinculoTrab
 #Region "ItemByPosition"
 	Public Sub [Item](ByVal Index As Integer)
 		Dim I As Integer
-		' An index at or past RowCount walks past the last row and leaves the cursor at EOF. For
-		' example, RowCount 5 and Index 7 make five MoveNext calls.
+		' An index at or past RowCount walks to the last row. For example, RowCount 5 and Index
+		' 7 make four MoveNext calls.
 		If Index >= RowCount Then
 			Rewind()
-			For I = 0 To RowCount - 1 Step 1
+			For I = 0 To RowCount - 2 Step 1
 				MoveNext()
 			Next
 			Return

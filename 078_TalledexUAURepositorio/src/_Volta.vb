@@ -875,10 +875,10 @@ Public MustInherit Class _Volta
 
            ' Seta o cursor para a linha que possua a ordinalidade passada
            If Index >= MyBase.RowCount Then
-               ' An index at or beyond RowCount steps once per row. With five rows and Index 7,
-               ' it advances five times and ends past the last row.
+               ' An index at or beyond RowCount steps once per row after the first. With five
+               ' rows and Index 7, it advances four times and ends on the last row.
                MyBase.Rewind()
-               For i As Integer = 0 To MyBase.RowCount - 1
+               For i As Integer = 0 To MyBase.RowCount - 2
                    MyBase.MoveNext()
                Next
            ElseIf Index <= 0 Then

@@ -1599,16 +1599,16 @@ Partial Public MustInherit Class _VoltaAutomatico
 
     ''' <summary>
     ''' Positions the cursor by rewinding and stepping forward, so the cost grows with Index. An
-    ''' Index at or beyond RowCount steps RowCount times from the first row. Zero or a negative
-    ''' Index stays on the first row.
+    ''' Index at or beyond RowCount steps RowCount - 1 times from the first row. Zero or a
+    ''' negative Index stays on the first row.
     ''' </summary>
     Public Overloads Sub Item(ByVal Index As Integer)
 
         If Index >= RowCount Then
             Rewind()
-            ' RowCount is read once when the loop starts, so this branch steps exactly as many
-            ' times as there are rows.
-            For i As Integer = 0 To RowCount - 1
+            ' RowCount is read once when the loop starts, so this branch steps exactly one
+            ' time fewer than there are rows.
+            For i As Integer = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

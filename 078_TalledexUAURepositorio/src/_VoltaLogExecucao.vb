@@ -541,14 +541,13 @@ Public MustInherit Class _VoltaLogExecucao
 
     ''' <summary>
     ''' Positions the cursor by rewinding and then calling MoveNext a counted number of times. Index
-    ''' 2 makes two moves and Index &lt;= 0 makes none. Index &gt;= RowCount makes RowCount moves:
-    ''' with RowCount 3 that is three moves, one more than the two made for Index 2, the last row
-    ''' index.
+    ''' 2 makes two moves and Index &lt;= 0 makes none. Index &gt;= RowCount makes RowCount - 1
+    ''' moves: with RowCount 3 that is two moves, the same two made for Index 2, the last row index.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         If (Index >= Me.RowCount) Then
             Me.Rewind()
-            Dim i As Integer = (Me.RowCount - 1)
+            Dim i As Integer = (Me.RowCount - 2)
             Dim i2 As Integer = 0
             Do While (i2 <= i)
                 Me.MoveNext()

@@ -1621,14 +1621,14 @@ Public MustInherit Class _VoltaProUAU
 	''' <summary>
 	''' Positions the recordset on the row at the given zero-based index. For example, Index 3
 	''' rewinds and then moves forward three times, landing on the fourth row. An index of
-	''' RowCount or more moves past the last row, leaving the recordset at EOF. An index of 0 or
-	''' less leaves it on the first row.
+	''' RowCount or more moves to the last row. An index of 0 or less leaves it on the first
+	''' row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
 		if Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 			Dim j As Integer = 0
-			For j = 0 To MyBase.RowCount - 1
+			For j = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 			Return

@@ -1130,13 +1130,13 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
 	''' and ends on the third row.
 	''' </summary>
 	Public Overloads Sub [Item](Index As Integer)
-		' An Index at or beyond RowCount makes RowCount moves from the first row and leaves the
-		' cursor after the last row, with no error. With 5 rows, Index 5 and Index 7 both make 5
-		' moves.
+		' An Index at or beyond RowCount makes RowCount - 1 moves from the first row and leaves
+		' the cursor on the last row, with no error. With 5 rows, Index 5 and Index 7 both make
+		' 4 moves.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
 
-			For j As Integer = 0 To MyBase.RowCount - 1
+			For j As Integer = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 

@@ -1686,12 +1686,12 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 		''' </summary>
 		Public Overloads Sub Item(ByVal Index As Integer)
 			Dim i As Integer
-			' An Index at or past RowCount steps through every row and leaves the cursor beyond
-			' the last one, rather than raising an error.
+			' An Index at or past RowCount steps through every row and leaves the cursor on the
+			' last row, rather than raising an error.
 			If Index >= Me.RowCount Then
 				Me.Rewind()
 
-				For i = 0 To Me.RowCount - 1
+				For i = 0 To Me.RowCount - 2
 					Me.MoveNext()
 				Next
 

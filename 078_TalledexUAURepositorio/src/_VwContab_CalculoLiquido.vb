@@ -3362,12 +3362,13 @@ Public MustInherit Class _VwContab_CalculoLiquido
 	''' </summary>
 	Public Shadows Sub Item(ByVal Index As Integer)
 		
-		' An Index at or past RowCount makes RowCount moves from the first row, leaving the
-		' cursor after the last row. With RowCount 5 and Index 9 that is five MoveNext calls.
+		' An Index at or past RowCount makes RowCount - 1 moves from the first row, leaving
+		' the cursor on the last row. With RowCount 5 and Index 9 that is four MoveNext
+		' calls.
 		' With no rows and Index 0 it only rewinds.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i As Integer = 0 To MyBase.RowCount - 1 
+			For i As Integer = 0 To MyBase.RowCount - 2 
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

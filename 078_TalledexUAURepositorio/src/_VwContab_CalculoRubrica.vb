@@ -3478,12 +3478,12 @@ Public MustInherit Class _VwContab_CalculoRubrica
 
         Dim i As Integer
 
-        ' An index at or beyond RowCount makes RowCount moves from the first row. That leaves
-        ' the cursor past the last row and raises no error. For example, with 5 rows, Item(9)
-        ' rewinds and calls MoveNext 5 times.
+        ' An index at or beyond RowCount makes RowCount - 1 moves from the first row. That
+        ' leaves the cursor on the last row and raises no error. For example, with 5 rows,
+        ' Item(9) rewinds and calls MoveNext 4 times.
         If Index >= MyBase.RowCount Then
             Rewind()
-            For i = 0 To RowCount - 1
+            For i = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then

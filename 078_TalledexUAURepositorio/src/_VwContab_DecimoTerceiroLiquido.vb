@@ -1288,11 +1288,11 @@ Inherits SqlClientEntity
     ''' example, Index 3 means Rewind and then 3 moves, which lands on the fourth row.
     ''' </summary>
     Public Sub Item(Index As Integer)
-        ' An Index at or beyond RowCount moves RowCount times, leaving the cursor one step past
-        ' the last row rather than on it. With 5 rows and Index 9, 5 moves are made.
+        ' An Index at or beyond RowCount moves RowCount - 1 times, leaving the cursor on the
+        ' last row. With 5 rows and Index 9, 4 moves are made.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
             Return

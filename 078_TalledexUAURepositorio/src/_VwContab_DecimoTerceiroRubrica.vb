@@ -2669,18 +2669,18 @@ Partial Public MustInherit Class _VwContab_DecimoTerceiroRubrica
        ''' <summary>
        ''' Moves the cursor to a zero-based row index, always starting from a Rewind. With RowCount
        ''' 3: Item(0) or any negative index stays on the first row, Item(2) moves twice to the
-       ''' third row, and Item(3) or higher ends past the last row. Each call costs as many moves
-       ''' as the index.
+       ''' third row, and Item(3) or higher ends on the last row. Each call costs as many moves as
+       ''' the index.
        ''' </summary>
        public Sub Item(ByVal Index As Integer)
            Dim i As Integer
 
-           ' An index at or past the end moves RowCount times, leaving the cursor after the last
-           ' row (Eof) instead of raising an error.
+           ' An index at or past the end moves RowCount - 1 times, leaving the cursor on the
+           ' last row instead of raising an error.
            If Index >= Me.RowCount Then
                Me.Rewind()
 
-               For i = 0 To Me.RowCount - 1
+               For i = 0 To Me.RowCount - 2
                    Me.MoveNext()
                Next
            Else

@@ -1758,13 +1758,13 @@ Public MustInherit Class _VwContab_FeriasLiquido
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
 		' Positioning always starts from the first row and steps forward, so the cost grows with
-		' Index. An Index at or beyond RowCount steps RowCount times and leaves the cursor past
+		' Index. An Index at or beyond RowCount steps RowCount - 1 times and leaves the cursor on
 		' the last row. An Index of 0 or less leaves it on the first row. Example with RowCount 3:
-		' Index 2 does two MoveNext calls and lands on the third row; Index 5 does three and ends
-		' past the last row.
+		' Index 2 does two MoveNext calls and lands on the third row; Index 5 does two and ends on
+		' the last row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -1222,17 +1222,18 @@ Public MustInherit Class _VwContab_FeriasRubrica
 
 		''' <summary>
 		''' Moves the cursor to the zero-based row Index by rewinding and stepping forward. An Index
-		''' of 0 or less lands on the first row. An Index of RowCount or more steps RowCount times
-		''' and ends past the last row. Example: with 5 rows, Item(2) makes two MoveNext calls and
-		''' stops on the third row, while Item(9) makes five calls and leaves no current row.
+		''' of 0 or less lands on the first row. An Index of RowCount or more steps RowCount - 1
+		''' times and ends on the last row. Example: with 5 rows, Item(2) makes two MoveNext calls
+		''' and stops on the third row, while Item(9) makes four calls and leaves the last row
+		''' current.
 		''' </summary>
 		Public Sub Item(ByVal Index As Integer)
 			Dim i As Integer
-			' This check comes first so that an Index past the end never steps more than RowCount
-			' times.
+			' This check comes first so that an Index past the end never steps more than
+			' RowCount - 1 times.
 			If Index >= MyBase.RowCount Then
 				MyBase.Rewind()
-				For i = 0 To MyBase.RowCount - 1
+				For i = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next
 			ElseIf Index <= 0 Then

@@ -1073,11 +1073,11 @@ Inherits SqlClientEntity
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
 		Dim i As Int32
-		' An Index at or above RowCount steps RowCount times, which ends past the last row. With 5
-		' rows, Item(9) makes five MoveNext calls.
+		' An Index at or above RowCount steps RowCount - 1 times, which ends on the last row. With
+		' 5 rows, Item(9) makes four MoveNext calls.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next i
 			Exit Sub

@@ -2592,11 +2592,12 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 	''' </summary>
 	Public Sub Item(ByVal Index As Integer)
 		Dim i As Integer
-		' An index at or past RowCount moves RowCount times from the first row. For example,
-		' RowCount 3 and Index 7 gives three moves, leaving the cursor after the last row.
+		' An index at or past RowCount moves RowCount - 1 times from the first row. For
+		' example, RowCount 3 and Index 7 gives two moves, leaving the cursor on the last
+		' row.
 		If Index >= MyBase.RowCount Then
 			MyBase.Rewind()
-			For i = 0 To MyBase.RowCount - 1
+			For i = 0 To MyBase.RowCount - 2
 				MyBase.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

@@ -974,7 +974,7 @@ Public MustInherit Class _Webhook
 
 	''' <summary>
 	''' Index is zero-based, and out-of-range values are clamped rather than rejected. With 5 rows,
-	''' Item(2) rewinds and moves twice to the third row. Item(7) moves 5 times, past the last row.
+	''' Item(2) rewinds and moves twice to the third row. Item(7) moves 4 times, to the last row.
 	''' Item(-1) stays on the first row.
 	''' </summary>
 	Public Sub Item(ByVal Index as Integer)
@@ -982,7 +982,7 @@ Public MustInherit Class _Webhook
 		If Index >= me.RowCount Then
 			me.Rewind()
 
-			For i As Integer = 0 to me.RowCount - 1
+			For i As Integer = 0 to me.RowCount - 2
 				me.MoveNext()
 			Next
 		ElseIf Index <= 0 Then

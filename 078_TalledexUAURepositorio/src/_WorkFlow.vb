@@ -807,12 +807,12 @@ Partial Public MustInherit Class _WorkFlow
 
 	Public Sub Item(ByVal Index As Integer)
 	
-		' Index at or past RowCount moves RowCount times from the first row, which leaves the
-		' cursor past the last row. Index 0 or negative stays on the first row. Otherwise the move
+		' Index at or past RowCount moves RowCount - 1 times from the first row, which leaves the
+		' cursor on the last row. Index 0 or negative stays on the first row. Otherwise the move
 		' is zero-based: Index 3 with 5 rows takes 3 MoveNext calls and lands on the fourth row.
 		If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-			For i As Integer = 0 To (MyBase.RowCount - 1)
+			For i As Integer = 0 To (MyBase.RowCount - 2)
 				MyBase.MoveNext()				
 			Next
 		ElseIf Index <= 0 Then

@@ -310,13 +310,13 @@ Public MustInherit Class _CategoriaMix
     ''' <summary>
     ''' Moves the cursor to the zero-based row Index. Index 0 or below stays on the first row.
     ''' Index 3 calls MoveNext three times, which lands on the fourth row. Any Index of RowCount
-    ''' or more is treated as Index = RowCount, so it moves past the last row.
+    ''' or more is treated as Index = RowCount, so it moves to the last row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
-            For i = 0 To MyBase.RowCount - 1
+            For i = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

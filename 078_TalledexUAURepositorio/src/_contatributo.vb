@@ -639,20 +639,19 @@ Public MustInherit Class _ContaTributo
 
     ''' <summary>
     ''' Item moves the cursor by rewinding and then stepping forward one row at a time, so the
-    ''' cost grows with Index. An Index at or beyond RowCount steps once for every row, which
-    ''' leaves the cursor past the last row rather than on it. Zero or a negative Index stays on
-    ''' the rewound position. With RowCount = 5, Item(2) makes two MoveNext calls and Item(9)
-    ''' makes five.
+    ''' cost grows with Index. An Index at or beyond RowCount steps once for every row after the
+    ''' first, which leaves the cursor on the last row. Zero or a negative Index stays on the
+    ''' rewound position. With RowCount = 5, Item(2) makes two MoveNext calls and Item(9) makes
+    ''' four.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
 
         If Index >= MyBase.RowCount Then
             MyBase.Rewind()
 
-            ' This loop makes one MoveNext per loaded row, so afterwards the cursor has run
-            ' off the end instead of resting on the last row. Code that reads a field right
-            ' after Item(RowCount) is reading past the data.
-            For i As Integer = 0 To MyBase.RowCount - 1
+            ' This loop makes one MoveNext per loaded row after the first, so afterwards
+            ' the cursor rests on the last row.
+            For i As Integer = 0 To MyBase.RowCount - 2
                 MyBase.MoveNext()
             Next
         ElseIf Index <= 0 Then

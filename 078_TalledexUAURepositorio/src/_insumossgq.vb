@@ -426,13 +426,13 @@ Public MustInherit Class _insumossgq
 	''' Positions the cursor by zero-based index by rewinding and stepping forward. For example,
 	''' Index 3 with 10 rows gives Rewind and then 3 MoveNext calls, so the cursor is on the
 	''' fourth row. Index 0 or a negative index stays on the first row. Index &gt;= RowCount
-	''' steps RowCount times, which moves past the last row.
+	''' steps RowCount - 1 times, which moves to the last row.
 	''' </summary>
 	Public Sub Item(ByVal Index As Int32)
                If Index >= MyBase.RowCount Then
                    MyBase.Rewind()
                    Dim i As Integer
-                   For i = 0 To (MyBase.RowCount - 1)
+                   For i = 0 To (MyBase.RowCount - 2)
                        MyBase.MoveNext()
                    Next
                ElseIf Index <= 0 Then

@@ -639,9 +639,8 @@ Public MustInherit Class _vendaShopping
 		''' Moves the cursor to a zero-based row by rewinding and stepping forward, so the cost
 		''' grows with Index. For example, Index 2 on a five-row set rewinds and calls MoveNext
 		''' twice, landing on the third row. Zero and negative values land on the first row. Any
-		''' value at or past RowCount steps RowCount times and leaves the cursor past the last row,
-		''' not on it. With no rows loaded, Index 0 takes that first branch and does only the
-		''' rewind.
+		''' value at or past RowCount steps RowCount - 1 times and leaves the cursor on the last
+		''' row. With no rows loaded, Index 0 takes that first branch and does only the rewind.
 		''' </summary>
 		Public Sub Item(Index As Integer)
 	
@@ -649,7 +648,7 @@ Public MustInherit Class _vendaShopping
 			' included, ends here rather than in the Index <= 0 branch.
 			If Index >= Me.RowCount Then
 				Rewind()
-				For i As Integer = 0 To Me.RowCount-1
+				For i As Integer = 0 To Me.RowCount-2
 					MoveNext()
 				Next
 				Return
