@@ -1,7 +1,8 @@
 ' Tests of the SELECT that DynamicQuery (026) builds through the table class ConfigCadObrigatorio of 078:
 ' a where with several operators, a join and an aggregate, the columns a query names beside its expressions, an
 ' IN over a subquery or a bit column's list, a LIKE on a numeric column, nested groups with TOP and ORDER BY, comparisons
-' with NULL, as text and parameters, and run on the stand-in; the rows copied to items, and a delete by the filters.
+' with NULL, as text and parameters, and run on the stand-in; the rows copied to items, and a delete by the filters;
+' a join condition added with an operand, and Item and GetInfoData past the last row.
 Imports Talledex.UAU.DAL
 
 
@@ -262,6 +263,30 @@ Public Class DynamicQueryTests
         e.Where.Anexos_Obrig.Value = 1
         Assert.Equal(1, e.Query.DeleteFromQuery())
         Assert.Equal("Fica", _db.Scalar("SELECT Tabela_Obrig FROM ConfigCadObrigatorio WHERE Processo_Obrig = 29001"))
+    End Sub
+
+    <Fact>
+    Public Sub AJoinConditionAddedWithAnOperandComparesWithIt()
+        Dim e As New ConfigCadObrigatorio()
+        e.Joins.Add("ProcessosObrig", "P", JoinParameter.enumJoinType.InnerJoin)
+        e.Joins("P").AddJoinCondition(Nothing, _ConfigCadObrigatorio.Parameters.Processo_Obrig, WhereParameter.Operand.GreaterThan).JoinColumn = "Num_proc"
+
+        Assert.EndsWith(" INNER JOIN [ProcessosObrig] AS [P] ON [ConfigCadObrigatorio].[Processo_Obrig] > [P].[Num_proc]", e.Query.GenerateSQL())
+    End Sub
+
+    <Fact>
+    Public Sub ItemPastTheEndRestsOnTheLastRowAndPastThatRowGetInfoDataIsEmpty()
+        _db.Execute("INSERT INTO ConfigCadObrigatorio VALUES (29101, 'A', 'Primeira', 'doc', 'ana', '2024-01-01', 1)" &
+                    " INSERT INTO ConfigCadObrigatorio VALUES (29101, 'B', 'Ultima', 'doc', 'ana', '2024-01-01', 2)")
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 29101
+        e.Query.AddOrderBy("Tabela_Obrig")
+        Assert.True(e.Query.Load())
+
+        e.Item(5)
+        Assert.Equal("B", e.GetInfoData().Tabela_Obrig)
+        e.MoveNext()
+        Assert.Null(e.GetInfoData().Tabela_Obrig)
     End Sub
 
     ''' <summary>An item the rows are copied to, with other types than the columns'.</summary>
