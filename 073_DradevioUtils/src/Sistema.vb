@@ -129,7 +129,7 @@ Public Class Servicos
         End Try
     End Function
     Public Function IniciarServico(ByVal nomeServico As String) As Boolean
-        Dim serviceController As ServiceController
+        Dim serviceController As ServiceController = Nothing
         Try
             ' Returns False for a missing service and True if it is already running.
             If Not Me.VerificarServicoExiste(nomeServico) Then Return False
@@ -148,10 +148,12 @@ Public Class Servicos
             End If
         Catch ex As Exception
             Return False
+        Finally
+            If serviceController IsNot Nothing Then serviceController.Dispose()
         End Try
     End Function
     Public Function PararServico(ByVal nomeServico As String) As Boolean
-        Dim serviceController As ServiceController
+        Dim serviceController As ServiceController = Nothing
         Try
             If Not Me.VerificarServicoExiste(nomeServico) Then Return False
             serviceController = New ServiceController(nomeServico)
@@ -169,10 +171,12 @@ Public Class Servicos
             Return False
         Catch ex As Exception
             Return False
+        Finally
+            If serviceController IsNot Nothing Then serviceController.Dispose()
         End Try
     End Function
     Public Function ReiniciarServico(ByVal nomeServico As String) As Boolean
-        Dim serviceController As ServiceController
+        Dim serviceController As ServiceController = Nothing
         Try
             If Not Me.VerificarServicoExiste(nomeServico) Then Return False
             serviceController = New ServiceController(nomeServico)
@@ -196,6 +200,8 @@ Public Class Servicos
             End If
         Catch ex As Exception
             Return False
+        Finally
+            If serviceController IsNot Nothing Then serviceController.Dispose()
         End Try
     End Function
     Public Function VerificarServicoExiste(ByVal nomeServico As String) As Boolean
@@ -203,14 +209,20 @@ Public Class Servicos
             Dim servicos() As ServiceController
             Dim servicoExiste As Boolean = False
             servicos = ServiceController.GetServices
-            For Each Servico As ServiceController In servicos
-                ' This is an exact comparison with =. The loop returns on the first match.
-                If Servico.ServiceName = nomeServico Then
-                    servicoExiste = True
-                    Return servicoExiste
-                End If
-            Next
-            Return servicoExiste
+            Try
+                For Each Servico As ServiceController In servicos
+                    ' This is an exact comparison with =. The loop returns on the first match.
+                    If Servico.ServiceName = nomeServico Then
+                        servicoExiste = True
+                        Return servicoExiste
+                    End If
+                Next
+                Return servicoExiste
+            Finally
+                For Each Servico As ServiceController In servicos
+                    Servico.Dispose()
+                Next
+            End Try
         Catch ex As Exception
             ' The error is rethrown so enumeration failures reach the callers' own Try blocks.
             Throw
@@ -261,6 +273,7 @@ Public Class Sistema
             ' The caller owns the token and the context and must pass both to FinalizarImpersonate
             ' to end impersonation and close the handle.
             usuarioRepresentado = newId.Impersonate()
+            newId.Dispose()
         Else
             ' The Win32 error code is valid only because the import sets SetLastError and nothing
             ' else runs between the call and this read.
