@@ -144,7 +144,7 @@ Namespace Integracao.Localidades
 				Dim Url = $"http://servicodados.ibge.gov.br/api/v1/localidades/estados/{estadosIBGE(uf.ToUpper())}/municipios"
 				Dim UrlHttps = Url.Replace("http:", "https:")
 
-				Dim WClient As New WebClient
+				Using WClient As New WebClient
 
 				' SecurityProtocol is process-wide, so this setting applies to every later request
 				' in the process until something reassigns it.
@@ -159,6 +159,7 @@ Namespace Integracao.Localidades
 				Catch ex As Exception
 					DadosJson = WClient.DownloadString(UrlHttps)
 				End Try
+				End Using
 
 				Municipios = JsonConvert.DeserializeObject(Of List(Of Municipio))(DadosJson)
 
