@@ -50,11 +50,15 @@ Public Class VwContab_DecimoTerceiroLiquido
         Dim rec As _Recordset = ExecuteSql(sql)
 
         'Verifica se Recordset veio vazio (nada!!!)...
-        If rec.EOF Then
-            Return False
-        Else
-            Return True
-        End If
+        Try
+            If rec.EOF Then
+                Return False
+            Else
+                Return True
+            End If
+        Finally
+            rec.Close()
+        End Try
 
     End Function
 
