@@ -919,9 +919,9 @@ Public Class GerCargoEmpresa
                 .AppendLine("WHERE Acao_HCarEmp <> 3")
                 .AppendLine("AND CodEmp_HCarEmp = " & codigoEmpresa)
                 .AppendLine(String.Format("AND CodCargo_HCarEmp = '{0}'", Replace(codigoCargo, "'", "''")))
-                .AppendLine(String.Format("AND (DataInicio_HCarEmp >= '{0}'",
+                .AppendLine(String.Format("AND (DataInicio_HCarEmp <= '{0}'",
                                             Format(dataInicio, "MM/dd/yyyy")))
-                .AppendLine(String.Format("AND DataTermino_HCarEmp <= '{0}'",
+                .AppendLine(String.Format("AND DataTermino_HCarEmp >= '{0}'",
                                             Format(dataInicio, "MM/dd/yyyy")) & ")")
                 .AppendLine("ORDER BY Num_HCarEmp DESC")
             End With
