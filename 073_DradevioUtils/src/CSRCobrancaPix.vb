@@ -54,7 +54,7 @@ Public Class CSRCobrancaPix
 		Try
 
 
-			Dim algoritmoSignature = If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA1, PkcsObjectIdentifiers.Sha1WithRsaEncryption.Id, If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA256, PkcsObjectIdentifiers.Sha256WithRsaEncryption.Id, PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id))
+			Dim algoritmoSignature = IdAlgoritmoAssinatura(signatureAlgorithm)
 
 			Dim list As System.Collections.IDictionary = New System.Collections.Specialized.OrderedDictionary()
 			list.Add(X509Name.CN, commonName)
@@ -187,6 +187,20 @@ Public Class CSRCobrancaPix
 
 	End Function
 
+	''' <summary>
+	''' The OID of the RSA signature with the requested hash, for the CSR generators.
+	''' </summary>
+	Private Shared Function IdAlgoritmoAssinatura(algoritmo As SignatureAlgorithm) As String
+		Select Case algoritmo
+			Case SignatureAlgorithm.SHA1
+				Return PkcsObjectIdentifiers.Sha1WithRsaEncryption.Id
+			Case SignatureAlgorithm.SHA256
+				Return PkcsObjectIdentifiers.Sha256WithRsaEncryption.Id
+			Case Else
+				Return PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id
+		End Select
+	End Function
+
 	Public Function ObtemChavePrivadaPEM(pair As AsymmetricCipherKeyPair) As String
 		Try
 			'Chave privada
@@ -280,7 +294,7 @@ Public Class CSRCobrancaPix
 		Try
 			Dim retorno As New InfoCertificado
 
-			Dim algoritmoSignature = If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA1, PkcsObjectIdentifiers.Sha1WithRsaEncryption.Id, If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA256, PkcsObjectIdentifiers.Sha256WithRsaEncryption.Id, PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id))
+			Dim algoritmoSignature = IdAlgoritmoAssinatura(signatureAlgorithm)
 
 			'' O common name só tem sentido chave atual, chave nova não precisamos do commonname, so deixamos passando commonname e gerador criado
 			Dim list As System.Collections.IDictionary = New System.Collections.Specialized.OrderedDictionary()
