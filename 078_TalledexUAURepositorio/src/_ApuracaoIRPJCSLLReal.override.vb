@@ -124,6 +124,38 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_aicr_J = Nothing
+            Me._Empresa_aicr_J = Nothing
+            Me._TipoApur_aicr_J = Nothing
+            Me._MesAnoApuracao_aicr_J = Nothing
+            Me._Trimestre_aicr_J = Nothing
+            Me._ValTotResultado_aicr_J = Nothing
+            Me._ValTotAdicoesIRPJ_aicr_J = Nothing
+            Me._ValTotAdicoesCSLL_aicr_J = Nothing
+            Me._ValTotExclusoesIRPJ_aicr_J = Nothing
+            Me._ValTotExclusoesCSLL_aicr_J = Nothing
+            Me._ValTotLucroRealIRPJ_aicr_J = Nothing
+            Me._ValTotLucroRealCSLL_aicr_J = Nothing
+            Me._ValTotPrejuizoFiscalAnterior_aicr_J = Nothing
+            Me._ValTotPrejuizoFiscalIRPJ_aicr_J = Nothing
+            Me._ValTotPrejuizoFiscalCSLL_aicr_J = Nothing
+            Me._ValTotBaseIRPJ_aicr_J = Nothing
+            Me._ValIRPJ_aicr_J = Nothing
+            Me._ValAdicIRPJ_aicr_J = Nothing
+            Me._ValTotCreditoIRRF_aicr_J = Nothing
+            Me._ValIRPJpagar_aicr_J = Nothing
+            Me._ValTotBaseCSLL_aicr_J = Nothing
+            Me._ValCSLL_aicr_J = Nothing
+            Me._ValTotCreditoCSLL_aicr_J = Nothing
+            Me._ValCSLLpagar_aicr_J = Nothing
+            Me._ValIRPJliquido_aicr_J = Nothing
+            Me._ValCSLLliquido_aicr_J = Nothing
+            Me._NumCimpIRPJ_aicr_J = Nothing
+            Me._NumCimpCSLL_aicr_J = Nothing
+            Me._ValCreditoIRRFProxExercicio_aicrv_J = Nothing
+            Me._ValCreditoCSLLProxExercicio_aicrv_J = Nothing
+            Me._UsrCad_aicr_J = Nothing
+            Me._DataCad_aicr_J = Nothing
         End Sub
 
         ''' <summary>
@@ -160,7 +192,7 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
         ''' Each column property below caches the condition from TearOff on its first read. That
         ''' first read also registers the condition in the JoinParameter if it was missing, so
         ''' merely reading one of these properties adds a join condition. Later reads return the
-        ''' cached object without going back to TearOff.
+        ''' cached object without going back to TearOff, until ClearJoinConditions empties the cache.
         ''' </summary>
         Private _Num_aicr_J As JoinCondition = Nothing
         Public ReadOnly Property Num_aicr As JoinCondition
