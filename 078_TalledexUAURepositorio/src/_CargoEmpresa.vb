@@ -907,7 +907,7 @@ Public MustInherit Class _CargoEmpresa
 	Public Overloads function GetInfoData() as CargoEmpresaInfo
 		Dim objCargoEmpresaInfo as CargoEmpresaInfo = New CargoEmpresaInfo()
 
-		If Not(Me.defaultView.EOF) OrElse Not(Me.defaultView.BOF)  THEN
+		If Not(Me.defaultView.EOF) AndAlso Not(Me.defaultView.BOF)  THEN
 			
 			objCargoEmpresaInfo.CodCargo_CarEmp = Me.CodCargo_CarEmp
 			objCargoEmpresaInfo.CodEmp_CarEmp = Me.CodEmp_CarEmp
