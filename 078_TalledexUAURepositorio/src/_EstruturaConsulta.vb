@@ -1195,9 +1195,9 @@ End Sub
 		
 		Dim objEstruturaConsultaInfo As New EstruturaConsultaInfo()
 		
-		' This condition is false only when both BOF and EOF are true, as in an empty view. In
-		' that case the object is returned with default field values.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' This condition is false when BOF or EOF is true, as in an empty view. In that case the
+		' object is returned with default field values.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objEstruturaConsultaInfo.Num_etc = Me.Num_etc
 			objEstruturaConsultaInfo.Nome_etc = Me.Nome_etc
 			objEstruturaConsultaInfo.Descr_etc = Me.Descr_etc

@@ -763,9 +763,9 @@ Public MustInherit Class _ItensOrdemCompraHist
 	''' </summary>
 	Public function GetInfoData() as ItensOrdemCompraHistInfo
 		Dim aReturn As New ItensOrdemCompraHistInfo()
-		' An empty recordset is both BOF and EOF. In that case every field of the returned
+		' With no current row (BOF or EOF, as in an empty recordset), every field of the returned
 		' object keeps its default value instead of being read from a row.
-		If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) then
+		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) then
 			aReturn.Empresa_IocH = Me.Empresa_IocH
 			aReturn.Obra_IocH = Me.Obra_IocH
 			aReturn.NumeroOC_IocH = Me.NumeroOC_IocH

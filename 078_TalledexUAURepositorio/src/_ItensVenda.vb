@@ -1006,9 +1006,9 @@ Public MustInherit Class _ItensVenda
    
       dim result as new ItensVendaInfo
 		
-      ' This is true unless the set is at both EOF and BOF, which means it has no rows. In that
-      ' case an info object with default values is returned.
-      if not Me.DefaultView.EOF  OrElse not Me.DefaultView.BOF then
+      ' This is true only on a current row, neither EOF nor BOF. An empty set or a cursor past
+      ' the last row returns an info object with default values.
+      if not Me.DefaultView.EOF  AndAlso not Me.DefaultView.BOF then
 			
 			result.Empresa_itv = Me.Empresa_itv
 			result.NumVend_Itv = Me.NumVend_Itv

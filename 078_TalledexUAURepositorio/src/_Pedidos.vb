@@ -1817,9 +1817,9 @@ End Sub
 	Public function GetInfoData() As PedidosInfo
            Dim objPedidosInfo As new PedidosInfo()
 
-           ' EOF together with BOF means no rows at all. A default PedidosInfo is then returned
-           ' instead of reading fields from an empty set.
-           If DefaultView.EOF AndAlso DefaultView.BOF  then
+           ' EOF or BOF means there is no current row. A default PedidosInfo is then returned
+           ' instead of reading fields from an empty set or past its last row.
+           If DefaultView.EOF OrElse DefaultView.BOF  then
                Return objPedidosInfo
            End If
 

@@ -953,7 +953,7 @@ End Sub
 
 	objPerguntasInfo = New PerguntasInfo()
 	' Se não há dados válidos
-	If CType(Me.DefaultView, RecordsetClass).EOF and CType(Me.DefaultView, RecordsetClass).BOF Then
+	If CType(Me.DefaultView, RecordsetClass).EOF Or CType(Me.DefaultView, RecordsetClass).BOF Then
 	Else
 		objPerguntasInfo.Num_Perg = Me.Num_Perg
 		objPerguntasInfo.Descr_Perg = Me.Descr_Perg

@@ -637,8 +637,8 @@ Partial Public MustInherit Class _RegistroControleMaterial
 	Public function GetInfoData() As RegistroControleMaterialInfo   
 		Dim ObjInfo As RegistroControleMaterialInfo = new RegistroControleMaterialInfo
 	
-			' EOF and BOF are true together only for an empty recordset.
-			If Not (CType(Me.DefaultView, RecordsetClass).EOF AndAlso CType(Me.DefaultView, RecordsetClass).BOF) Then
+			' EOF or BOF is true when there is no current row, as in an empty recordset.
+			If Not (CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF) Then
 				
 				' The four key columns, TipoOrigem_ContMat and Entregue_ContMat are always
 				' copied. A nullable column that holds NULL is not copied, so the matching
