@@ -865,6 +865,11 @@ Public MustInherit Class _ApuracaoIRPJCSLLPagamento
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumAic_aicp_J = Nothing
+            _Tipo_aicp_J = Nothing
+            _EmpresaProc_aicp_J = Nothing
+            _ObraProc_aicp_J = Nothing
+            _NumProc_aicp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

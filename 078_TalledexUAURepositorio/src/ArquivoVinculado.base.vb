@@ -805,6 +805,15 @@ Public class JoinClause
 	
 	Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_arq_J = Nothing
+			Me._Identificador_arq_J = Nothing
+			Me._Empresa_arq_J = Nothing
+			Me._Caminho_arq_J = Nothing
+			Me._UsrCad_arq_J = Nothing
+			Me._DataCad_arq_J = Nothing
+			Me._Origem_arq_J = Nothing
+			Me._NumArc_arq_J = Nothing
+			Me._Compactado_arq_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause, _

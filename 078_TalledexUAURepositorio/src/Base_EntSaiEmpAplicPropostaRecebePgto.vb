@@ -1156,6 +1156,12 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_es_J = Nothing
+		Me._Banco_es_J = Nothing
+		Me._Conta_es_J = Nothing
+		Me._Num_es_J = Nothing
+		Me._EntSai_es_J = Nothing
+		Me._Num_prpg_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(FromJoinClause As _EntSaiEmpAplicPropostaRecebePgto.JoinClause,ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

@@ -849,6 +849,10 @@ End Class
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear() 
+            Me._Empresa_ccpe_J = Nothing
+            Me._Banco_ccpe_J = Nothing
+            Me._Conta_ccpe_J = Nothing
+            Me._Numero_ccpe_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

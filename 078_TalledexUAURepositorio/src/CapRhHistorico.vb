@@ -632,11 +632,16 @@ _joinparameter.ClearResultColumnFromJoinedTable()
 End Sub
 
 ''' <summary>
-''' Only the join conditions are cleared here, and only the per-column cached handles of
-''' this JoinClause instance refer to them.
+''' Clears the join conditions and the per-column cached handles of this JoinClause
+''' instance that refer to them.
 ''' </summary>
 Protected Sub ClearJoinConditions()
 _joinparameter.JoinConditions.Clear()
+_NumCapRH_CapRhHist_J = Nothing
+_DataFolha_CapRhHist_J = Nothing
+_CodSind_CapRhHist_J = Nothing
+_UsrAlt_CapRhHist_J = Nothing
+_DataAlt_CapRhHist_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

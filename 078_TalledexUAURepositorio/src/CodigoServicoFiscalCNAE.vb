@@ -1547,6 +1547,16 @@ End Class
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinParameter.JoinConditions.Clear()
+			Me._NumCsf_csfc_J = Nothing
+			Me._CodigoAec_csfc_J = Nothing
+			Me._PorcBaseCalculoINSS_csfc_J = Nothing
+			Me._PorcINSS_csfc_J = Nothing
+			Me._DeduzirNfINSS_csfc_J = Nothing
+			Me._ReterINSSMenorQueMinimo_csfc_J = Nothing
+			Me._PorcBaseCalculoINSSAdicional_csfc_J = Nothing
+			Me._PorcINSSAdicional_csfc_J = Nothing
+			Me._DeduzirNfINSSAdicional_csfc_J = Nothing
+			Me._TipoINSSAdicional_csfc_J = Nothing
 		End Sub
 		
 		''' <summary>

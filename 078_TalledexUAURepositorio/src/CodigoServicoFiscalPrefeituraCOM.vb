@@ -849,6 +849,18 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._NumCsf_csfp_J = Nothing
+Me._NumCid_csfp_J = Nothing
+Me._PorcBaseCalculoISS_csfp_J = Nothing
+Me._PorcISS_csfp_J = Nothing
+Me._DeduzirNfISS_csfp_J = Nothing
+Me._CodServico_csfp_J = Nothing
+Me._CodTributacaoMunicipio_csfp_J = Nothing
+Me._NaturezaOperacao_csfp_J = Nothing
+Me._RegimeEspecialTributacao_csfp_J = Nothing
+Me._ReterISSNoMunicipio_csfp_J = Nothing
+Me._Num_csfp_J = Nothing
+Me._CarregarCEIDaObra_csfp_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) as JoinCondition

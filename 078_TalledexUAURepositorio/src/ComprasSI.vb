@@ -554,6 +554,16 @@ Public MustInherit Class _ComprasSI
 
                    Protected Sub ClearJoinConditions()
                        Me._joinparameter.JoinConditions.Clear()
+                       Me._Sequencia_csi_J = Nothing
+                       Me._Empresa_csi_J = Nothing
+                       Me._Obra_csi_J = Nothing
+                       Me._Ins_csi_J = Nothing
+                       Me._PlMes_csi_J = Nothing
+                       Me._DataPedido_csi_J = Nothing
+                       Me._DataOrdCompra_csi_J = Nothing
+                       Me._DataEntrega_csi_J = Nothing
+                       Me._DataAplic_csi_J = Nothing
+                       Me._Valor_csi_J = Nothing
                    End Sub
 
                    Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

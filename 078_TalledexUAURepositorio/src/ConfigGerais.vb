@@ -270,6 +270,9 @@ Public MustInherit Class _ConfigGerais
 		
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Item_cfg_J = Nothing
+            _Configuracao_cfg_J = Nothing
+            _Valor_cfg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.EQUAL) as JoinCondition

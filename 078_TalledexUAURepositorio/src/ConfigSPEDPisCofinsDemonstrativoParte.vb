@@ -1233,6 +1233,13 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._NumCspc_cdemp_J = Nothing
+Me._CodigoDem_cdemp_J = Nothing
+Me._Parte_cdemp_J = Nothing
+Me._TipoDemonstrativo_cdemp_J = Nothing
+Me._UsrCad_cdemp_J = Nothing
+Me._DataCad_cdemp_J = Nothing
+Me._TipoLancamento_cdemp_J = Nothing
 End Sub		
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

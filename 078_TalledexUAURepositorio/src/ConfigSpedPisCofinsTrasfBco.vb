@@ -692,6 +692,11 @@ End Class
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCspc_csptb_J = Nothing
+			Me._CAP_csptb_J = Nothing
+			Me._TipoReceita_csptb_J = Nothing
+			Me._DataCad_csptb_J = Nothing
+			Me._UsrCad_csptb_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter as UAUADODB.Parameter, _

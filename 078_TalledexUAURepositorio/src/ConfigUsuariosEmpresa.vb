@@ -710,6 +710,10 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._CodEmp_cfg_J = Nothing
+		Me._Usuario_cfg_J = Nothing
+		Me._Configuracao_cfg_J = Nothing
+		Me._Valor_cfg_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As _ConfigUsuariosEmpresa.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

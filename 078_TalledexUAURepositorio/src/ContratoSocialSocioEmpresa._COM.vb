@@ -2095,10 +2095,28 @@ Public MustInherit Class _ContratoSocialSocioEmpresa
 
 		''' <summary>
 		''' Clears every condition on the join, including those cached in the _J fields. Those
-		''' fields would then refer to conditions no longer in the list.
+		''' fields are also set back to Nothing, so the next read registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_csse_J = Nothing
+			Me._EmpresaSocia_csse_J = Nothing
+			Me._PorcCota_csse_J = Nothing
+			Me._ValCota_csse_J = Nothing
+			Me._VinculoSocietario_csse_J = Nothing
+			Me._Cap_csse_J = Nothing
+			Me._PorcCotaVotante_csse_J = Nothing
+			Me._TipoRelacionamentoSocietario_csse_J = Nothing
+			Me._Obra_csse_J = Nothing
+			Me._CodPesRepLegal_csse_J = Nothing
+			Me._QualificacaoPesSped_csse_J = Nothing
+			Me._ObraInsumo_csse_J = Nothing
+			Me._ItemProcesso_csse_J = Nothing
+			Me._InsumoPlanejado_csse_J = Nothing
+			Me._Produto_csse_J = Nothing
+			Me._Contrato_csse_J = Nothing
+			Me._Item_csse_J = Nothing
+			Me._Comp_csse_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause , ColumnParameter As Parameter , Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 

@@ -1345,9 +1345,21 @@ Public MustInherit Class _ControleNormas
 			Protected Sub ClearJoinConditions()
 
 				' Removes every condition on this join, including those returned earlier.
-				' JoinCondition objects cached in this instance still refer to conditions that are
-				' no longer in the collection.
+				' JoinCondition objects cached in this instance are set back to Nothing as well,
+				' so the next read registers a new condition.
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Num_ContNorma_J = Nothing
+				Me._Codigo_ContNorma_J = Nothing
+				Me._Versao_ContNorma_J = Nothing
+				Me._Titulo_ContNorma_J = Nothing
+				Me._Descri_ContNorma_J = Nothing
+				Me._Origem_ContNorma_J = Nothing
+				Me._Status_ContNorma_J = Nothing
+				Me._UsrCad_ContNorma_J = Nothing
+				Me._DtCad_ContNorma_J = Nothing
+				Me._UsrAlt_ContNorma_J = Nothing
+				Me._DtAlt_ContNorma_J = Nothing
+				Me._Anexos_ContNorma_J = Nothing
 
 			End Sub
 

@@ -1000,6 +1000,12 @@ Public MustInherit Class _CotacaoGeral
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Num_CotG_J = Nothing
+		_Descricao_CotG_J = Nothing
+		_UsrCad_CotG_J = Nothing
+		_DataCad_CotG_J = Nothing
+		_CasaDecQtde_CotG_J = Nothing
+		_CasaDecPreco_CotG_J = Nothing
 	End Sub
 	
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

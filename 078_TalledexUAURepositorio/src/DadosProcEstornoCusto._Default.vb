@@ -1482,6 +1482,16 @@ Partial Public MustInherit Class _DadosProcEstornoCusto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCont_dest_J = Nothing
+			Me._Empresa_dest_J = Nothing
+			Me._Obra_dest_J = Nothing
+			Me._CodForn_dest_J = Nothing
+			Me._TipoDoc_dest_J = Nothing
+			Me._IntExt_dest_J = Nothing
+			Me._UsrCad_dest_J = Nothing
+			Me._DataCad_dest_J = Nothing
+			Me._NumProc_dest_J = Nothing
+			Me._DataProc_dest_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

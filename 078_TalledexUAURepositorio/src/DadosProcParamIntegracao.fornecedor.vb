@@ -71,6 +71,14 @@ Partial Public MustInherit Class _DadosProcParamIntegracao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ProcPar_J = Nothing
+            _NumProc_ProcPar_J = Nothing
+            _Obra_ProcPar_J = Nothing
+            _CasaDecQtde_ProcPar_J = Nothing
+            _CasaDecPreco_ProcPar_J = Nothing
+            _CodDepartamento_ProcPar_J = Nothing
+            _Comentario_ProcPar_J = Nothing
+            _CodPesNovoBeneficiario_ProcPar_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1484,6 +1484,19 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 	Me._joinparameter.JoinConditions.Clear()
+	Me._Empresa_dep_J = Nothing
+	Me._Numero_Dep_J = Nothing
+	Me._Banco_Dep_J = Nothing
+	Me._Conta_Dep_J = Nothing
+	Me._Agencia_Dep_J = Nothing
+	Me._Data_Dep_J = Nothing
+	Me._Valor_Dep_J = Nothing
+	Me._Conciliado_Dep_J = Nothing
+	Me._HistLanc_Dep_J = Nothing
+	Me._CategMovFin_Dep_J = Nothing
+	Me._Anexos_Dep_J = Nothing
+	Me._UsrCad_dep_J = Nothing
+	Me._DataCad_dep_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1851,10 +1851,25 @@ End Class
 
 	''' <summary>
 	''' Empties the condition dictionary that AddJoinCondition and the TearOff properties look
-	''' up. Conditions cached in this wrapper's fields are not cleared.
+	''' up. It also sets the conditions cached in this wrapper's fields back to Nothing.
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_descI_J = Nothing
+		_Contrato_descI_J = Nothing
+		_Item_descI_J = Nothing
+		_Cod_DescI_J = Nothing
+		_Taxa_descI_J = Nothing
+		_DtCriacao_descI_J = Nothing
+		_Venc_descI_J = Nothing
+		_ItemProc_descI_J = Nothing
+		_Forn_descI_J = Nothing
+		_CAP_descI_J = Nothing
+		_Quem_descI_J = Nothing
+		_CodigoCmf_DescI_J = Nothing
+		_ChqNominal_DescI_J = Nothing
+		_Valor_DescI_J = Nothing
+		_FornProcPrincipal_DescI_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1361,6 +1361,18 @@ Public Class ColumnNames
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_devm_J = Nothing
+            Me._Empresa_devm_J = Nothing
+            Me._NumNfSai_devm_J = Nothing
+            Me._NumNfEnt_devm_J = Nothing
+            Me._CodForn_devm_J = Nothing
+            Me._Valor_devm_J = Nothing
+            Me._Operacao_devm_J = Nothing
+            Me._DataCad_devm_J = Nothing
+            Me._UsrCad_devm_J = Nothing
+            Me._Excluido_devm_J = Nothing
+            Me._Obs_devm_J = Nothing
+            Me._Anexos_devm_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

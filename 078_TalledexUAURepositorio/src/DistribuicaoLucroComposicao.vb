@@ -1439,6 +1439,15 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 	Me._joinparameter.JoinConditions.Clear()
+	Me._Id_dlc_J = Nothing
+	Me._Iddl_dlc_J = Nothing
+	Me._TipoValor_dlc_J = Nothing
+	Me._Composicao_dlc_J = Nothing
+	Me._TipoComposicao_dlc_J = Nothing
+	Me._Descricao_dlc_J = Nothing
+	Me._EmpresaBanco_dlc_J = Nothing
+	Me._Banco_dlc_J = Nothing
+	Me._Conta_dlc_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

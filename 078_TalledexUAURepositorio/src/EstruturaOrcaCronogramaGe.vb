@@ -765,6 +765,15 @@ Private _whereClause As WhereClause = Nothing
 
 		Protected Overloads Sub ClearJoinConditions()			
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Empresa_eoc_J = Nothing
+				Me._Obra_eoc_J = Nothing
+				Me._NumOrca_eoc_J = Nothing
+				Me._Serv_eoc_J = Nothing
+				Me._Item_eoc_J = Nothing
+				Me._Periodo_eoc_J = Nothing
+				Me._Sequencia_eoc_J = Nothing
+				Me._Qtde_eoc_J = Nothing
+				Me._NumGe_eoc_J = Nothing
 		End Sub		
 		
 

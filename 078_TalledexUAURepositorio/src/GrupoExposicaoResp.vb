@@ -936,6 +936,10 @@ Public class JoinClause
 
     Protected Sub ClearJoinConditions()
     	Me._joinparameter.JoinConditions.Clear
+    	Me._NumGExp_gExpResp_J = Nothing
+    	Me._CodPes_gExpResp_J = Nothing
+    	Me._UsrAlt_gExpResp_J = Nothing
+    	Me._DataAlt_gExpResp_J = Nothing
 	End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

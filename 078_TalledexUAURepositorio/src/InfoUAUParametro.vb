@@ -769,6 +769,15 @@ End Property
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Numcgr_iconsp_J = Nothing
+		_Parametrocgr_iconsp_J = Nothing
+		_IntExtCgr_iconsp_J = Nothing
+		_NumIAgd_iconsp_J = Nothing
+		_Tipo_iconsp_J = Nothing
+		_Descr_iconsp_J = Nothing
+		_Valor_iconsp_J = Nothing
+		_ConsParam_iconsp_J = Nothing
+		_MultiSelecao_iconsp_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

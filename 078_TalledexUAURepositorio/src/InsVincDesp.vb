@@ -1442,6 +1442,16 @@ Private _ItemVinc_ivd_J As JoinCondition = Nothing
 
        Protected Sub ClearJoinConditions()
            _joinparameter.JoinConditions.Clear()
+           _Empresa_Ivd_J = Nothing
+           _Obra_Ivd_J = Nothing
+           _CodIns_Ivd_J = Nothing
+           _ProdVinc_Ivd_J = Nothing
+           _ContratoVinc_Ivd_J = Nothing
+           _ObraVinc_Ivd_J = Nothing
+           _Custo_Ivd_J = Nothing
+           _Desembolso_Ivd_J = Nothing
+           _EmpresaVinc_Ivd_J = Nothing
+           _ItemVinc_ivd_J = Nothing
        End Sub
 
        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

@@ -1124,6 +1124,12 @@ Public MustInherit Class _InsumoOrca
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_InsO_J = Nothing
+			_Obra_InsO_J = Nothing
+			_CodOrc_InsO_J = Nothing
+			_CodIns_InsO_J = Nothing
+			_CodUn_InsO_J = Nothing
+			_TipoControle_InsO_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1340,6 +1340,13 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ich_J = Nothing
+			Me._Empresa_ich_J = Nothing
+			Me._DtInicio_ich_J = Nothing
+			Me._DtFim_ich_J = Nothing
+			Me._UsrAlteracao_ich_J = Nothing
+			Me._DtAlteracao_ich_J = Nothing
+			Me._ContaReduzida_ich_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -742,6 +742,12 @@ Public MustInherit Class _IntegracaoEmpresaFilialHCM
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_iefh_J = Nothing
+            Me._Empresa_iefh_J = Nothing
+            Me._EmpresaHCM_iefh_J = Nothing
+            Me._FilialHCM_iefh_J = Nothing
+            Me._UsrAlteracao_iefh_J = Nothing
+            Me._DtAlteracao_iefh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1165,6 +1165,16 @@ Public MustInherit Class _ItensRequisicaoEstoqueMob
         
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumReqEst_reitens_J = Nothing
+            _NumItemReq_reitens_J = Nothing
+            _EmpresaReqEst_reitens_J = Nothing
+            _ObraReqEst_reitens_J = Nothing
+            _InsumoItemReq_reitens_J = Nothing
+            _UnidadeItemReq_reitens_J = Nothing
+            _SaldoItemReq_reitens_J = Nothing
+            _QuantidadeItemReq_reitens_J = Nothing
+            _PrecoUnitItemReq_reitens_J = Nothing
+            _CasasDecItemReq_reitens_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

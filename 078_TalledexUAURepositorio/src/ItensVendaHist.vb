@@ -1449,6 +1449,20 @@ Public Function ColumnNamesCOM() AS ItensVendaHistColumnNames
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Itvh_J = Nothing
+            _Obra_Itvh_J = Nothing
+            _NumVend_Itvh_J = Nothing
+            _NumVhist_Itvh_J = Nothing
+            _NumProdPsc_itvh_J = Nothing
+            _CodPerson_Itvh_J = Nothing
+            _ValProd_Itvh_J = Nothing
+            _QtdeProd_Itvh_J = Nothing
+            _Contrato_Itvh_J = Nothing
+            _Item_Itvh_J = Nothing
+            _ValComissaoDir_Itvh_J = Nothing
+            _PorcentComissao_itvh_J = Nothing
+            _PorcentItem_itvh_J = Nothing
+            _UnicoItemDimob_itvh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

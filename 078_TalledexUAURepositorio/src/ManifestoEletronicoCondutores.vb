@@ -801,6 +801,10 @@ Public MustInherit Class _ManifestoEletronicoCondutores
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_mec_J = Nothing
+            _EmpresaMe_mec_J = Nothing
+            _NumMe_mec_J = Nothing
+            _CodPesCondutor_mec_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1342,6 +1342,14 @@ Public MustInherit Class _ModeloNF
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Num_mnf_J = Nothing
+            _Descr_mnf_J = Nothing
+            _CodModelo_mnf_J = Nothing
+            _UsrCad_mnf_J = Nothing
+            _DataCad_mnf_J = Nothing
+            _AtInat_mnf_J = Nothing
+            _UsrAlt_mnf_J = Nothing
+            _DataAlt_mnf_J = Nothing
 
         End Sub
 

@@ -934,6 +934,12 @@ Public MustInherit Class _ObraConfigPgtoDebito
 		Protected Sub ClearJoinConditions()
 			
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_ocpd_J = Nothing
+			Me._Obra_ocpd_J = Nothing
+			Me._BancoOcp_ocpd_J = Nothing
+			Me._NumForma_ocpd_J = Nothing
+			Me._FormaPgto_ocpd_J = Nothing
+			Me._TipoPgto_ocpd_J = Nothing
 
 		End Sub
 		

@@ -1797,6 +1797,19 @@ End Class
 	''' </summary>
 	Protected Sub ClearJoinConditions() 
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_ofisc_J = Nothing
+		Me._Obra_ofisc_J = Nothing
+		Me._RET_ofisc_J = Nothing
+		Me._CNPJRET_ofisc_J = Nothing
+		Me._NaturezaEmpree_ofisc_J = Nothing
+		Me._IdentificadorSCP_ofisc_J = Nothing
+		Me._DataInicioRET_ofisc_J = Nothing
+		Me._CalculaRETposHabitese_ofisc_J = Nothing
+		Me._CalculaReceitaPorcProprietario_ofisc_J = Nothing
+		Me._MatriculaObraPrefeitura_ofisc_J = Nothing
+		Me._IndicadorObra_ofisc_J = Nothing
+		Me._CodPesTomPrest_ofisc_J = Nothing
+		Me._CNOTomPrest_ofisc_J = Nothing
 	End Sub
        
 

@@ -563,10 +563,19 @@ Public MustInherit Class _OcorrenciaVinculo
 
         ''' <summary>
         ''' Clears every condition of this join, including those added through the tear-off.
-        ''' Their cached references then point at conditions no longer in the join.
+        ''' Their cached fields are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ocv_J = Nothing
+            _NumDoc_ocv_J = Nothing
+            _Obs_ocv_J = Nothing
+            _UsrCad_ocv_J = Nothing
+            _DataCad_ocv_J = Nothing
+            _Status_ocv_J = Nothing
+            _NumVtwf_ocv_J = Nothing
+            _NumOco_ocv_J = Nothing
+            _Empresa_ocv_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1261,6 +1261,13 @@ Public MustInherit Class _OrcaPlanPendenciaSinc
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_opps_J = Nothing
+			_NumPla_opps_J = Nothing
+			_StatusPend_opps_J = Nothing
+			_DescPendencia_opps_J = Nothing
+			_DataAlt_opps_J = Nothing
+			_UsrAlt_opps_J = Nothing
+			_NumCio_opps_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -668,6 +668,14 @@ Public MustInherit Class _PlanilhaCronogramaGe
 
 		Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_plm_J = Nothing
+            Me._Obra_plm_J = Nothing
+            Me._NumOrca_plm_J = Nothing
+            Me._Serv_plm_J = Nothing
+            Me._Item_plm_J = Nothing
+            Me._Periodo_plm_J = Nothing
+            Me._Qtde_plm_J = Nothing
+            Me._NumGe_plm_J = Nothing
 		End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _

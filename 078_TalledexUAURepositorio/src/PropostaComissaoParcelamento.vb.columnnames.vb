@@ -922,6 +922,16 @@ Partial Public MustInherit Class _PropostaComissaoParcelamento
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProp_pcp_J = Nothing
+            _NumPcs_pcp_J = Nothing
+            _NumParcel_pcp_J = Nothing
+            _PorcentRec_pcp_J = Nothing
+            _PorcentParcCom_pcp_J = Nothing
+            _FormaLiberacao_pcp_J = Nothing
+            _NumParcelaProposta_pcp_J = Nothing
+            _TipoPar_pcp_J = Nothing
+            _CodigoStatusEscritura_pcp_J = Nothing
+            _ParcelamentoAut_pcp_J = Nothing
         End Sub
 
         ''' <summary>

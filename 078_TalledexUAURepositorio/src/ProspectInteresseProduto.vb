@@ -812,6 +812,9 @@ End Class
         ''' <remarks>Necessário usar esta propriedade para criar um relacionamento/cláusula <b>FROM N:N</b> na <b>MasterClass</b></remarks>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProd_pip_J = Nothing
+            _NumPpt_pip_J = Nothing
+            _NumPpi_pip_J = Nothing
         End Sub
 
 

@@ -1200,10 +1200,16 @@ Private _CodESocial_PDCReaj_J As Talledex.UAU.DAL.JoinCondition = Nothing
 
 ''' <summary>
 ''' Removes every condition on the shared JoinParameter, including ones added through
-''' other JoinClause wrappers. The cached _J fields are not cleared.
+''' other JoinClause wrappers. The cached _J fields are also set back to Nothing.
 ''' </summary>
 Protected Sub ClearJoinConditions()				
 _joinparameter.JoinConditions.Clear()
+_CodProvDesc_PDCReaj_J = Nothing
+_NumCapRH_PDCReaj_J = Nothing
+_DataFolha_PDCReaj_J = Nothing
+_Valor_PDCReaj_J = Nothing
+_Qtde_PDCReaj_J = Nothing
+_CodESocial_PDCReaj_J = Nothing
 End Sub	
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause , ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

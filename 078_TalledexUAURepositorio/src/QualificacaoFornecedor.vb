@@ -2413,6 +2413,26 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_Quali_J = Nothing
+			_CodPes_Quali_J = Nothing
+			_Quali_Quali_J = Nothing
+			_DtQuali_Quali_J = Nothing
+			_Resultado_Quali_J = Nothing
+			_ComResal_Quali_J = Nothing
+			_SisQuali_Quali_J = Nothing
+			_Visita_Quali_J = Nothing
+			_NotaVisita_Quali_J = Nothing
+			_Verificar_Quali_J = Nothing
+			_NotaVerificar_Quali_J = Nothing
+			_Entrevista_Quali_J = Nothing
+			_NotaEntrevista_Quali_J = Nothing
+			_Outros_Quali_J = Nothing
+			_NotaOutros_Quali_J = Nothing
+			_UsrCad_Quali_J = Nothing
+			_DtCad_Quali_J = Nothing
+			_UsrAlt_Quali_J = Nothing
+			_DtAlt_Quali_J = Nothing
+			_Emp_Quali_J = Nothing
 		End Sub
 
 		''' <summary>

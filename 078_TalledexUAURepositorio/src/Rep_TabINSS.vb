@@ -912,6 +912,13 @@ End Function
 		
 		Protected sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Aliquota_Inss_J = Nothing
+			_ValorInferior_Inss_J = Nothing
+			_ValorLimite_Inss_J = Nothing
+			_UsrAlt_Inss_J = Nothing
+			_DataAlt_Inss_J = Nothing
+			_DataInicioVig_Inss_J = Nothing
+			_ValorMaiorRet_Inss_J = Nothing
 		End sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, _

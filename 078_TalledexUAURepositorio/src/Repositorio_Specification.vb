@@ -1630,6 +1630,17 @@ Public MustInherit Class _EstruturaPlanTotal
         ''' </summary>
         Protected sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ept_J = Nothing
+            _Obra_ept_J = Nothing
+            _Item_ept_J = Nothing
+            _Serv_ept_J = Nothing
+            _Prod_ept_J = Nothing
+            _Contrato_ept_J = Nothing
+            _Sequencia_ept_J = Nothing
+            _CodItem_ept_J = Nothing
+            _Tipo_ept_J = Nothing
+            _Qtde_ept_J = Nothing
+            _Anexos_ept_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(Byval FromJoinClause as JoinClause ,Byval ColumnParameter as Parameter , Optional Byval Operand as DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) as JoinCondition

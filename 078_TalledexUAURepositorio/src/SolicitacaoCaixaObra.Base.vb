@@ -1693,6 +1693,18 @@ End Class
        
        Protected Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._Num_SolCx_J = Nothing
+           Me._Empresa_SolCx_J = Nothing
+           Me._Obra_SolCx_J = Nothing
+           Me._CodPes_SolCx_J = Nothing
+           Me._CodIns_SolCx_J = Nothing
+           Me._Valor_SolCx_J = Nothing
+           Me._DtVencimento_SolCx_J = Nothing
+           Me._Observacao_SolCx_J = Nothing
+           Me._Anexos_SolCx_J = Nothing
+           Me._DtAlteracao_SolCx_J = Nothing
+           Me._UsuarioAlteracao_SolCx_J = Nothing
+           Me._Reembolso_SolCx_J = Nothing
        End Sub
 
        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

@@ -2156,6 +2156,19 @@ Public MustInherit Class _TaxaBoleto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumTaxa_Txb_J = Nothing
+			Me._Empresa_Txb_J = Nothing
+			Me._ObraVen_Txb_J = Nothing
+			Me._NumVen_Txb_J = Nothing
+			Me._Banco_Txb_J = Nothing
+			Me._TipoPrc_Txb_J = Nothing
+			Me._ValTaxa_Txb_J = Nothing
+			Me._UsrCad_Txb_J = Nothing
+			Me._NumParcGerPrc_Txb_J = Nothing
+			Me._NumParcPrc_Txb_J = Nothing
+			Me._SeuNum_Txb_J = Nothing
+			Me._DataCad_Txb_J = Nothing
+			Me._Anexos_Txb_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -433,6 +433,14 @@ Me._joinparameter.ClearResultColumnFromJoinedTable()
 End Sub
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._CodTerc_TerRh_J = Nothing
+Me._EmpRh_TerRh_J = Nothing
+Me._Desc_TerRh_J = Nothing
+Me._Percentual_TerRh_J = Nothing
+Me._ProcJudTer_TerRh_J = Nothing
+Me._DtAlt_TerRh_J = Nothing
+Me._UsrAlt_TerRh_J = Nothing
+Me._Informar_TerRh_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1074,6 +1074,14 @@ Public MustInherit Class _UnidadeAnuncio
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_uanu_J = Nothing
+			Me._ProdUdt_uanu_J = Nothing
+			Me._NumPerUdt_uanu_J = Nothing
+			Me._NumAnu_uanu_J = Nothing
+			Me._ValAnuncio_uanu_J = Nothing
+			Me._Anuncio_uanu_J = Nothing
+			Me._TipoContrato_uanu_J = Nothing
+			Me._NumCim_uanu_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

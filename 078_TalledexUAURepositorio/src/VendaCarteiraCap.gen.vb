@@ -1044,6 +1044,11 @@ Public MustInherit Class _VendaCarteiraCap
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_vcc_J = Nothing
+			Me._Idvc_vcc_J = Nothing
+			Me._Cap_vcc_J = Nothing
+			Me._UsrCad_vcc_J = Nothing
+			Me._DataCad_vcc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1481,6 +1481,22 @@ Public MustInherit Class _Abastecimento
 			' This removes the ON conditions only. Result columns chosen with AddResultColumn
 			' stay.
 			_joinparameter.JoinConditions.Clear()
+			_NumSeq_Abas_J = Nothing
+			_NumPatEqu_Abas_J = Nothing
+			_EmpObr_Abas_J = Nothing
+			_CodObr_Abas_J = Nothing
+			_HodometroInicial_Abas_J = Nothing
+			_HodometroFinal_Abas_J = Nothing
+			_Qtde_Abas_J = Nothing
+			_ValorUnt_Abas_J = Nothing
+			_CodOperador_Abas_J = Nothing
+			_CodForn_Abas_J = Nothing
+			_DataCad_Abas_J = Nothing
+			_DataAlt_Abas_J = Nothing
+			_UsrCad_Abas_J = Nothing
+			_UsrAlt_Abas_J = Nothing
+			_Anexo_Abas_J = Nothing
+			_CodTComb_Abas_J = Nothing
 		End Sub
 
 		'**

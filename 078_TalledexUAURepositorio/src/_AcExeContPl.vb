@@ -1367,6 +1367,16 @@ Public MustInherit Class _AcExeContPl
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_AcPl_J = Nothing
+            Me._Contrato_AcPl_J = Nothing
+            Me._CodAec_AcPl_J = Nothing
+            Me._PlMes_AcPl_J = Nothing
+            Me._Prod_AcPl_J = Nothing
+            Me._ContratoPl_AcPl_J = Nothing
+            Me._Item_AcPl_J = Nothing
+            Me._Servico_AcPl_J = Nothing
+            Me._SequenciaPl_AcPl_J = Nothing
+            Me._NumPer_AcPl_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1380,11 +1380,29 @@ Public MustInherit Class _AcServico
 		End Sub
 
 		''' <summary>
-		''' Clearing the conditions does not reset the cached _J fields. A cached condition would
-		''' then be returned even though it is no longer in JoinConditions.
+		''' Clearing the conditions also resets the cached _J fields to Nothing, so the next read
+		''' registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_acs_J = Nothing
+			_Obra_acs_J = Nothing
+			_Item_acs_J = Nothing
+			_Mes_acs_J = Nothing
+			_Serv_acs_J = Nothing
+			_Prod_acs_J = Nothing
+			_Contrato_acs_J = Nothing
+			_Data_acs_J = Nothing
+			_Qtde_acs_J = Nothing
+			_Quem_acs_J = Nothing
+			_Num_acs_J = Nothing
+			_Anexos_acs_J = Nothing
+			_ContratoServ_acs_J = Nothing
+			_CodAcExeCont_acs_J = Nothing
+			_NumLotProd_acs_J = Nothing
+			_NumPer_acs_J = Nothing
+			_Retrabalho_acs_J = Nothing
+			_CodExternoInteg_acs_J = Nothing
 		End Sub
 
 		''' <summary>
@@ -1414,7 +1432,7 @@ Public MustInherit Class _AcServico
 
 		''' <summary>
 		''' The first read fetches the condition through the tear-off, and later reads return the
-		''' cached one for the life of this wrapper.
+		''' cached one until ClearJoinConditions resets it.
 		''' </summary>
 		Public ReadOnly Property Empresa_acs() As JoinCondition
 			Get

@@ -2229,6 +2229,23 @@ End Function
 		Protected Sub ClearJoinConditions()
 						
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_acest_J = Nothing
+			Me._Obra_acest_J = Nothing
+			Me._Item_acest_J = Nothing
+			Me._Prod_acest_J = Nothing
+			Me._Contrato_acest_J = Nothing
+			Me._Serv_acest_J = Nothing
+			Me._Mes_acest_J = Nothing
+			Me._Sequencia_acest_J = Nothing
+			Me._NumAcs_acest_J = Nothing
+			Me._Qtde_acest_J = Nothing
+			Me._Anexos_acest_J = Nothing
+			Me._ContratoServ_acest_J = Nothing
+			Me._CodAcExeCont_acest_J = Nothing
+			Me._NumTar_acest_J = Nothing
+			Me._SequenciaTar_acest_J = Nothing
+			Me._NumTarFunc_AcEst_J = Nothing
+			Me._CodExternoInteg_acest_J = Nothing
 			
 		End Sub
 		

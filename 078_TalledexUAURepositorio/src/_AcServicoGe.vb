@@ -1005,6 +1005,18 @@ Public MustInherit Class _AcServicoGe
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_acsg_J = Nothing
+            _Obra_acsg_J = Nothing
+            _Item_acsg_J = Nothing
+            _Mes_acsg_J = Nothing
+            _Serv_acsg_J = Nothing
+            _Prod_acsg_J = Nothing
+            _Contrato_acsg_J = Nothing
+            _NumGestao_acsg_J = Nothing
+            _Data_acsg_J = Nothing
+            _Qtde_acsg_J = Nothing
+            _Quem_acsg_J = Nothing
+            _Num_acsg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1909,11 +1909,26 @@ Public MustInherit Class _AcompContratoVenda
         End Sub
 
         ''' <summary>
-        ''' Clears every condition on this join. Any conditions held in this wrapper's per-column
-        ''' fields still point at the removed objects.
+        ''' Clears every condition on this join and sets this wrapper's per-column fields back to
+        ''' Nothing, so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_acv_J = Nothing
+            Me._Obra_acv_J = Nothing
+            Me._NumContrato_acv_J = Nothing
+            Me._NumAcomp_acv_J = Nothing
+            Me._DataAcomp_acv_J = Nothing
+            Me._DataAcompFim_acv_J = Nothing
+            Me._UsrAcomp_acv_J = Nothing
+            Me._Aprovado_acv_J = Nothing
+            Me._ObsEntrega_acv_J = Nothing
+            Me._Placa_acv_J = Nothing
+            Me._RespPes_acv_J = Nothing
+            Me._UfPlaca_acv_J = Nothing
+            Me._MotoristaPes_acv_J = Nothing
+            Me._ObraVenda_acv_J = Nothing
+            Me._MunicipioAcomp_acv_J = Nothing
         End Sub
 
         ''' <summary>

@@ -896,6 +896,14 @@ Public MustInherit Class _AcompExeOrcamento
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_AcOrc_J = Nothing
+			_Contrato_AcOrc_J = Nothing
+			_CodAcomp_AcOrc_J = Nothing
+			_Item_AcOrc_J = Nothing
+			_Servico_AcOrc_J = Nothing
+			_MesPl_AcOrc_J = Nothing
+			_NumOrca_AcOrc_J = Nothing
+			_NumPas_AcOrc_J = Nothing
 
 		End Sub
 

@@ -1409,11 +1409,30 @@ Public Class JoinClause
     End Sub
 
     ''' <summary>
-    ''' Only the dictionary is emptied. The per-column fields below still hold the conditions
-    ''' they cached, and they return those without adding them back.
+    ''' Empties the dictionary and sets the per-column fields below back to Nothing, so their
+    ''' next read adds a new condition.
     ''' </summary>
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _Empresa_aec_J = Nothing
+        _Contrato_aec_J = Nothing
+        _Cod_aec_J = Nothing
+        _Item_aec_J = Nothing
+        _Serv_aec_J = Nothing
+        _Sequencia_aec_J = Nothing
+        _CodItem_aec_J = Nothing
+        _Qtde_aec_J = Nothing
+        _Porc_aec_J = Nothing
+        _DtCriacao_aec_J = Nothing
+        _DtInicio_aec_J = Nothing
+        _DtFim_aec_J = Nothing
+        _Etapa_aec_J = Nothing
+        _Obs_aec_J = Nothing
+        _Status_aec_J = Nothing
+        _Usuario_aec_J = Nothing
+        _CodMed_aec_J = Nothing
+        _Anexos_aec_J = Nothing
+        _CodGeral_aec_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(FromJoinClause as JoinClause ,ColumnParameter as UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.equal) as Talledex.UAU.DAL.JoinCondition
@@ -1449,7 +1468,7 @@ Public Class JoinClause
 
         ''' <summary>
         ''' Cached on the first read of this JoinClause instance. Later reads skip the
-        ''' dictionary, so they keep returning this object even after ClearJoinConditions.
+        ''' dictionary until ClearJoinConditions sets the field back to Nothing.
         ''' </summary>
         Public ReadOnly Property Empresa_aec() As Talledex.UAU.DAL.JoinCondition 
             Get

@@ -2409,12 +2409,33 @@ End Class
         End Sub
 
         ''' <summary>
-        ''' Clears the JoinParameter's conditions but leaves the _J caches of this instance as they
-        ''' are.
+        ''' Clears the JoinParameter's conditions and sets the _J caches of this instance back to
+        ''' Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Num_ac_J = Nothing
+            _CodForn_ac_J = Nothing
+            _DataInicio_ac_J = Nothing
+            _DataTermino_ac_J = Nothing
+            _UFEntrega_ac_J = Nothing
+            _ValorMinPedCIF_ac_J = Nothing
+            _DiasPagamento_ac_J = Nothing
+            _RegraDiasPgto_ac_J = Nothing
+            _Contato_ac_J = Nothing
+            _Email_ac_J = Nothing
+            _AtInat_ac_J = Nothing
+            _UsrCad_ac_J = Nothing
+            _DataCad_ac_J = Nothing
+            _Confirmado_ac_J = Nothing
+            _CodServFrete_ac_J = Nothing
+            _Anexos_ac_J = Nothing
+            _ControlaEst_ac_J = Nothing
+            _AcompEntrega_ac_J = Nothing
+            _ValorMinPedFOB_ac_J = Nothing
+            _Objeto_ac_J = Nothing
+            _TipoAcordo_ac_J = Nothing
 
         End Sub
 

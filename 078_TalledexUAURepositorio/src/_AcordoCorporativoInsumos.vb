@@ -2295,10 +2295,26 @@ Public MustInherit Class _AcordoCorporativoInsumos
 			
 			''' <summary>
 			''' Clears every condition on the underlying JoinParameter. The cached _J fields of this
-			''' wrapper still point to the removed conditions.
+			''' wrapper are set back to Nothing as well.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Num_aci_J = Nothing
+				Me._NumAc_aci_J = Nothing
+				Me._CodIns_aci_J = Nothing
+				Me._Preco_aci_J = Nothing
+				Me._DiasEntrega_aci_J = Nothing
+				Me._QtdeMinima_aci_J = Nothing
+				Me._TipoFrete_aci_J = Nothing
+				Me._Observacao_aci_J = Nothing
+				Me._Unid_aci_J = Nothing
+				Me._Multiplo_aci_J = Nothing
+				Me._PorcIPI_aci_J = Nothing
+				Me._ValorIPI_aci_J = Nothing
+				Me._PorcICMS_aci_J = Nothing
+				Me._ValorICMS_aci_J = Nothing
+				Me._PorcDifICMS_aci_J = Nothing
+				Me._ValorDifICMS_aci_J = Nothing
 			End Sub
 			
 			''' <summary>

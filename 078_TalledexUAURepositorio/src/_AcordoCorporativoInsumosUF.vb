@@ -737,6 +737,12 @@ Public MustInherit Class _AcordoCorporativoInsumosUF
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _ID_aciuf_J = Nothing
+            _CodIns_aciuf_J = Nothing
+            _UF_aciuf_J = Nothing
+            _EmAcordo_aciuf_J = Nothing
+            _Usr_aciuf_J = Nothing
+            _Data_aciuf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -986,6 +986,11 @@ Public MustInherit Class _AcordoCorporativoObrasExcluidas
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumAc_acoe_J = Nothing
+			Me._Obra_acoe_J = Nothing
+			Me._Empresa_acoe_J = Nothing
+			Me._DataCad_acoe_J = Nothing
+			Me._UsrCad_acoe_J = Nothing
 		End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1377,11 +1377,21 @@ Public MustInherit Class _AcordoCorporativoServicos
 
         ''' <summary>
         ''' Removes every condition of this join, including those cached in the per-column
-        ''' properties here. Those cached references keep pointing at conditions that are no longer
-        ''' in the join.
+        ''' properties here. Those cached fields are also set back to Nothing, so the next read
+        ''' registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_acs_J = Nothing
+            Me._NumAc_acs_J = Nothing
+            Me._CodServ_acs_J = Nothing
+            Me._Preco_acs_J = Nothing
+            Me._DiasEntrega_acs_J = Nothing
+            Me._QtdeMinima_acs_J = Nothing
+            Me._TipoFrete_acs_J = Nothing
+            Me._Observacao_acs_J = Nothing
+            Me._Unid_acs_J = Nothing
+            Me._Multiplo_acs_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -1413,7 +1423,7 @@ Public MustInherit Class _AcordoCorporativoServicos
 		
         ''' <summary>
         ''' Caching the TearOff result keeps one condition per column for the life of this
-        ''' JoinClause.
+        ''' JoinClause, or until ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property Num_acs() As JoinCondition
             Get

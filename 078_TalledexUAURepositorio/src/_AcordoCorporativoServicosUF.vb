@@ -590,6 +590,12 @@ Public MustInherit Class _AcordoCorporativoServicosUF
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._ID_acsuf_J = Nothing
+			Me._CodServ_acsuf_J = Nothing
+			Me._UF_acsuf_J = Nothing
+			Me._EmAcordo_acsuf_J = Nothing
+			Me._Usr_acsuf_J = Nothing
+			Me._Data_acsuf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) as JoinCondition

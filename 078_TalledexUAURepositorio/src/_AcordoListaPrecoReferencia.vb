@@ -603,6 +603,9 @@ Public MustInherit Class _AcordoListaPrecoReferencia
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_aclpr_J = Nothing
+            Me._NumAc_aclpr_J = Nothing
+            Me._NumLista_aclpr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1528,6 +1528,15 @@ Public MustInherit Class _AcordoReajuste
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Reaj_J = Nothing
+            _DataAcordo_Reaj_J = Nothing
+            _TipoAcordo_Reaj_J = Nothing
+            _DataEfetiva_Reaj_J = Nothing
+            _Descricao_Reaj_J = Nothing
+            _Anexos_Reaj_J = Nothing
+            _UsrCad_Reaj_J = Nothing
+            _DataCad_Reaj_J = Nothing
+            _CodPesSind_Reaj_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

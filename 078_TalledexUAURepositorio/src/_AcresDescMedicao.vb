@@ -1709,6 +1709,17 @@ Public MustInherit Class _AcresDescMedicao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Acd_J = Nothing
+            _Contrato_Acd_J = Nothing
+            _CodMed_Acd_J = Nothing
+            _NumProc_Acd_J = Nothing
+            _NumParc_Acd_J = Nothing
+            _Num_Acd_J = Nothing
+            _Tipo_Acd_J = Nothing
+            _Modo_Acd_J = Nothing
+            _Valor_Acd_J = Nothing
+            _NumProcFilho_Acd_J = Nothing
+            _NumParcFilho_Acd_J = Nothing
         End Sub
     
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

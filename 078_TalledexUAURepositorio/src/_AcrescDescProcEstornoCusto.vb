@@ -1548,6 +1548,15 @@ End Sub
 ''' </summary>
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._NumCont_adest_J = Nothing
+Me._NumParc_adest_J = Nothing
+Me._Numero_adest_J = Nothing
+Me._Tipo_adest_J = Nothing
+Me._Modo_adest_J = Nothing
+Me._Descricao_adest_J = Nothing
+Me._Valor_adest_J = Nothing
+Me._Data_adest_J = Nothing
+Me._ModoOrigem_adest_J = Nothing
 End Sub
 
 ''' <summary>

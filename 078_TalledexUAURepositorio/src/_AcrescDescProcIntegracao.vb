@@ -1463,11 +1463,21 @@ Public MustInherit Class _AcrescDescProcIntegracao
             Me._joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' Clears every condition of this join at once, including those cached in the _X_J fields,
-        ''' which then refer to conditions no longer in the join.
+        ''' Clears every condition of this join at once and sets the _X_J fields back to Nothing,
+        ''' so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_acd_J = Nothing
+            Me._Obra_acd_J = Nothing
+            Me._NumProc_acd_J = Nothing
+            Me._NumParc_acd_J = Nothing
+            Me._Numero_acd_J = Nothing
+            Me._Tipo_acd_J = Nothing
+            Me._Descricao_acd_J = Nothing
+            Me._Valor_acd_J = Nothing
+            Me._Cap_acd_J = Nothing
+            Me._HistLanc_acd_J = Nothing
         End Sub
         ''' <summary>
         ''' Retorna uma nova condição de Join.

@@ -1939,6 +1939,30 @@ Public MustInherit Class _AcrescDesc_Proc
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_acd_J = Nothing
+            _Numero_acd_J = Nothing
+            _NumProc_acd_J = Nothing
+            _NumParc_acd_J = Nothing
+            _Obra_acd_J = Nothing
+            _Tipo_acd_J = Nothing
+            _Modo_acd_J = Nothing
+            _Descricao_acd_J = Nothing
+            _Valor_acd_J = Nothing
+            _Data_acd_J = Nothing
+            _Cap_acd_J = Nothing
+            _NumProcFilho_Acd_J = Nothing
+            _NumParcFilho_Acd_J = Nothing
+            _ObraFilho_Acd_J = Nothing
+            _UsrCAd_Acd_J = Nothing
+            _ModoOrigem_Acd_J = Nothing
+            _DAtaCad_Acd_J = Nothing
+            _Anexos_acd_J = Nothing
+            _HistLanc_acd_J = Nothing
+            _TipoAcrescDesc_acd_J = Nothing
+            _DescCompensacao_acd_J = Nothing
+            _NumDev_acd_J = Nothing
+            _NumEdm_acd_J = Nothing
+            _CalcDesc_acd_J = Nothing
         End Sub
 
 

@@ -2064,10 +2064,25 @@ Public MustInherit Class _AdContSi
 
 			''' <summary>
 			''' Clears every condition on the underlying join parameter, including ones added
-			''' through AddJoinCondition. The cached _J fields are left unchanged.
+			''' through AddJoinCondition. The cached _J fields are reset to Nothing too.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Empresa_AdSi_J = Nothing
+				Me._Obra_AdSi_J = Nothing
+				Me._NumProc_AdSi_J = Nothing
+				Me._InsumoProc_AdSi_J = Nothing
+				Me._Item_AdSi_J = Nothing
+				Me._Prod_AdSi_J = Nothing
+				Me._Contrato_AdSi_J = Nothing
+				Me._Comp_AdSi_J = Nothing
+				Me._InsumoPL_AdSi_J = Nothing
+				Me._PLMes_AdSi_J = Nothing
+				Me._NumContrato_AdSi_J = Nothing
+				Me._NumAd_AdSi_J = Nothing
+				Me._Preco_AdSi_J = Nothing
+				Me._ItemCont_AdSi_J = Nothing
+				Me._Num_AdSi_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

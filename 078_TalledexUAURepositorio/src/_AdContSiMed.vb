@@ -1203,6 +1203,23 @@ Public MustInherit Class _AdContSiMed
 			' Removes every condition of this join, including those added through the tear-off
 			' properties.
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_AdSiMed_J = Nothing
+			_Obra_AdSiMed_J = Nothing
+			_Contrato_AdSiMed_J = Nothing
+			_CodMed_AdSiMed_J = Nothing
+			_InsMed__AdSiMed_J = Nothing
+			_Prod_AdSiMed_J = Nothing
+			_ContratoPl_AdSiMed_J = Nothing
+			_ItemPl_AdSiMed_J = Nothing
+			_Comp_AdSiMed_J = Nothing
+			_InsumoPl_AdSiMed_J = Nothing
+			_ItemContrato_AdSiMed_J = Nothing
+			_Valor_AdSiMed_J = Nothing
+			_UsrAlt_AdSiMed_J = Nothing
+			_DataAlt_AdSiMed_J = Nothing
+			_NumAdContSi_AdSiMed_J = Nothing
+			_NumAdiantVinc_AdSiMed_J = Nothing
+			_ValorExcedente_AdSiMed_J = Nothing
 		End Sub 			
 
 		

@@ -1404,6 +1404,17 @@ Public Class JoinClause
     <System.Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Design", "CA1047")> _
     Protected Sub ClearJoinConditions()
         Me._joinparameter.JoinConditions.Clear()
+        Me._Num_adc_J = Nothing
+        Me._EmpresaProcPar_adc_J = Nothing
+        Me._ObraProcParc_adc_J = Nothing
+        Me._NumProcPar_adc_J = Nothing
+        Me._CodPes_adc_J = Nothing
+        Me._Valor_adc_J = Nothing
+        Me._ValorRes_adc_J = Nothing
+        Me._Data_adc_J = Nothing
+        Me._UsrCad_adc_J = Nothing
+        Me._DataCad_adc_J = Nothing
+        Me._NumVen_adc_J = Nothing
     End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

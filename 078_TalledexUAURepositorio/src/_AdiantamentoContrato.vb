@@ -1399,11 +1399,23 @@ Public MustInherit Class _AdiantamentoContrato
         End Sub
     
         ''' <summary>
-        ''' Clears the conditions on the shared JoinParameter, but not the conditions cached on this
+        ''' Clears the conditions on the shared JoinParameter and the conditions cached on this
         ''' wrapper.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_AdCont_J = Nothing
+            Me._Contrato_AdCont_J = Nothing
+            Me._Num_AdCont_J = Nothing
+            Me._Obra_AdCont_J = Nothing
+            Me._NumProc_AdCont_J = Nothing
+            Me._Valor_AdCont_J = Nothing
+            Me._DataCad_AdCont_J = Nothing
+            Me._UsrCad_AdCont_J = Nothing
+            Me._NumCot_AdCont_J = Nothing
+            Me._CalcDesc_AdCont_J = Nothing
+            Me._DescontoVinc_AdCont_J = Nothing
+            Me._Total_AdCont_J = Nothing
         End Sub
     
         ''' <summary>

@@ -54,11 +54,45 @@ Partial Public MustInherit Class _AdiantamentoQuinz
 		End Sub
 
 		''' <summary>
-		''' Only the JoinParameter's dictionary is emptied. The cached fields below keep the
-		''' condition objects they already hold.
+		''' Empties the JoinParameter's dictionary and sets the cached fields below back to
+		''' Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_AdQ_J = Nothing
+			_Empresa_AdQ_J = Nothing
+			_Obra_AdQ_J = Nothing
+			_DataFolha_AdQ_J = Nothing
+			_ValorAdiant_AdQ_J = Nothing
+			_ValorRemuneracao_AdQ_J = Nothing
+			_ValorIrrf_AdQ_J = Nothing
+			_CodProvDesc_AdQ_J = Nothing
+			_ValorProvDesc_AdQ_J = Nothing
+			_ValorArredRem_AdQ_J = Nothing
+			_ValorTransporte_AdQ_J = Nothing
+			_QtdeHoras_AdQ_J = Nothing
+			_ValorArred_AdQ_J = Nothing
+			_ValorAdicional_AdQ_J = Nothing
+			_UsrCad_AdQ_J = Nothing
+			_DataCad_AdQ_J = Nothing
+			_NumProc_AdQ_J = Nothing
+			_ObraProc_AdQ_J = Nothing
+			_EmpresaProc_AdQ_J = Nothing
+			_ValProventos_AdQ_J = Nothing
+			_ValDescontos_AdQ_J = Nothing
+			_ValBruto_AdQ_J = Nothing
+			_ValTribIrrf_AdQ_J = Nothing
+			_PorcAliqIrrf_AdQ_J = Nothing
+			_DataPgto_AdQ_J = Nothing
+			_CAP_AdQ_J = Nothing
+			_DataPrevistaPgto_AdQ_J = Nothing
+			_ValSalBase_AdQ_J = Nothing
+			_CodCargo_AdQ_J = Nothing
+			_NumFunc_AdQ_J = Nothing
+			_CodDep_AdQ_J = Nothing
+			_BaseBrutaIRRF_AdQ_J = Nothing
+			_VlrDedIRRFDependente_AdQ_J = Nothing
+			_IndicaCalculoIRRF_AdQ_J = Nothing
 		End Sub
 
 		''' <summary>
@@ -101,9 +135,8 @@ Partial Public MustInherit Class _AdiantamentoQuinz
 		''' <summary>
 		''' Each column property reads through the tear-off only once and then returns the
 		''' cached object. Reading the property is what registers the condition on the join, so
-		''' merely touching it changes the query. The cache is never reset, so after
-		''' ClearJoinConditions the property keeps returning the earlier object, and that object
-		''' is no longer in JoinConditions.
+		''' merely touching it changes the query. ClearJoinConditions resets the cache, so the
+		''' next read after it registers a new condition.
 		''' </summary>
 		Public ReadOnly Property NumCapRH_AdQ As JoinCondition
 			Get
@@ -482,8 +515,8 @@ Partial Public MustInherit Class _AdiantamentoQuinz
 					Dim where As JoinCondition
 					' Once ClearJoinConditions has run, this key is gone, so the next read
 					' builds and adds a fresh condition. Reads through the JoinClause
-					' properties do not, because they return their cached object without
-					' reaching this code.
+					' properties do too, because ClearJoinConditions also resets their
+					' cached objects.
 					If _clause.JoinConditions.ContainsKey("NumCapRH_AdQ") then
 						where = _clause.JoinConditions("NumCapRH_AdQ")
 

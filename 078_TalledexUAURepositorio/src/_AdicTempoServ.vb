@@ -978,6 +978,15 @@ Public MustInherit Class _AdicTempoServ
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_AdT_J = Nothing
+			_CodProvDesc_AdT_J = Nothing
+			_Tempo_AdT_J = Nothing
+			_UsrCad_AdT_J = Nothing
+			_UsrAlt_AdT_J = Nothing
+			_DataCad_AdT_J = Nothing
+			_DataAlt_AdT_J = Nothing
+			_Anexos_AdT_J = Nothing
+			_TempoCompletado_AdT_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _AdicTempoServ.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As DAL.JoinCondition

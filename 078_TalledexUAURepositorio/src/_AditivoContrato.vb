@@ -1507,6 +1507,18 @@ Public Overridable Property s_Empresa_Aditivo As String
 
 	  Protected Sub ClearJoinConditions()
 		 Me._joinparameter.JoinConditions.Clear()
+		 Me._Empresa_Aditivo_J = Nothing
+		 Me._Contrato_Aditivo_J = Nothing
+		 Me._Num_Aditivo_J = Nothing
+		 Me._Obs_Aditivo_J = Nothing
+		 Me._Status_Aditivo_J = Nothing
+		 Me._UsrAlt_Aditivo_J = Nothing
+		 Me._DataAlt_Aditivo_J = Nothing
+		 Me._UsrAprovou_Aditivo_J = Nothing
+		 Me._DataAprovou_Aditivo_J = Nothing
+		 Me._Anexos_Aditivo_J = Nothing
+		 Me._ValorContrato_Aditivo_J = Nothing
+		 Me._DataCad_Aditivo_J = Nothing
 	  End Sub
 
 	  ''' <summary>

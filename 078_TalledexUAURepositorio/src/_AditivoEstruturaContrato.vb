@@ -1507,6 +1507,17 @@ Public MustInherit Class _AditivoEstruturaContrato
 			' This method is Protected, so only JoinClause and classes derived from it can clear
 			' the conditions. Callers outside reuse conditions through the key lookup instead.
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_AdEst_J = Nothing
+			Me._Contrato_AdEst_J = Nothing
+			Me._NumAditivo_AdEst_J = Nothing
+			Me._Serv_AdEst_J = Nothing
+			Me._Sequencia_AdEst_J = Nothing
+			Me._Tipo_AdEst_J = Nothing
+			Me._CodItem_AdEst_J = Nothing
+			Me._Qtde_AdEst_J = Nothing
+			Me._Item_AdEst_J = Nothing
+			Me._QtdeMedida_AdEst_J = Nothing
+			Me._StatusItem_AdEst_J = Nothing
 		End Sub
 
 		''' <summary>

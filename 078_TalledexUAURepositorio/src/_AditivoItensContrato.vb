@@ -2224,6 +2224,24 @@ Public MustInherit Class _AditivoItensContrato
 		''' </summary>
 		Overloads Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ItensAd_J = Nothing
+			_Contrato_ItensAd_J = Nothing
+			_NumAditivo_ItensAd_J = Nothing
+			_Serv_ItensAd_J = Nothing
+			_Descr_ItensAd_J = Nothing
+			_Unid_ItensAd_J = Nothing
+			_Qtde_ItensAd_J = Nothing
+			_Preco_ItensAd_J = Nothing
+			_Origem_ItensAd_J = Nothing
+			_TipoServMat_ItensAd_J = Nothing
+			_ValorContrato_ItensAd_J = Nothing
+			_ValorAditivo_ItensAd_J = Nothing
+			_Item_ItensAd_J = Nothing
+			_ItemCont_ItensAd_J = Nothing
+			_QtdeMedida_ItensAd_J = Nothing
+			_TotalMedido_ItensAd_J = Nothing
+			_NumPla_ItensAd_J = Nothing
+			_StatusItem_ItensAd_J = Nothing
 		End Sub
 		
 		Public Function  AddJoinCondition( ByVal FromJoinClause As JoinClause, _

@@ -1041,6 +1041,16 @@ Public MustInherit Class _Adquirentes
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_adq_J = Nothing
+            Me._DataCad_adq_J = Nothing
+            Me._UsrCad_adq_J = Nothing
+            Me._AtInat_adq_J = Nothing
+            Me._CAPAluguel_adq_J = Nothing
+            Me._CodCategFinanAluguel_adq_J = Nothing
+            Me._CodCategFinanDep_adq_J = Nothing
+            Me._CAPAjustes_adq_J = Nothing
+            Me._CodCategFinanAjustes_adq_J = Nothing
+            Me._HistLancPadrao_adq_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

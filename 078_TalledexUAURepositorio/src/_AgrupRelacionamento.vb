@@ -768,6 +768,10 @@ Public MustInherit Class _AgrupRelacionamento
 		Protected Sub ClearJoinConditions()
 		
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumRlc_agr_J = Nothing
+			Me._NumGrlc_agr_J = Nothing
+			Me._UsrCad_agr_J = Nothing
+			Me._DataCad_agr_J = Nothing
 			
 		End Sub
 

@@ -1219,6 +1219,15 @@ Public MustInherit Class _AjusteApuracaoICMS
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_aai_J = Nothing
+			Me._MesFa_aai_J = Nothing
+			Me._TipoApurFa_aai_J = Nothing
+			Me._CodigoTaai_aai_J = Nothing
+			Me._ValorAjuste_aai_J = Nothing
+			Me._UsrCad_aai_J = Nothing
+			Me._DataCad_aai_J = Nothing
+			Me._CodigoTog_aai_J = Nothing
+			Me._NumTdpi_aai_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -1509,6 +1509,16 @@ Public MustInherit Class _AjusteApuracaoICMSNotasFiscaisEnt
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_aainfe_J = Nothing
+			_MesFa_aainfe_J = Nothing
+			_TipoApur_aainfe_J = Nothing
+			_NumNfe_aainfe_J = Nothing
+			_NumNfeol_aainfe_J = Nothing
+			_NumNfeob_aainfe_J = Nothing
+			_CodigoTaai_aainfe_J = Nothing
+			_ValorAjuste_aainfe_J = Nothing
+			_DataCad_aainfe_J = Nothing
+			_UsrCad_aainfe_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

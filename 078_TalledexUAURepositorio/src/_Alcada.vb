@@ -1434,6 +1434,15 @@ Public MustInherit Class _Alcada
 		
 		Protected Sub ClearJoinConditions()			
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_alc_J = Nothing
+			Me._Login_alc_J = Nothing
+			Me._Tipo_alc_J = Nothing
+			Me._Valor_alc_J = Nothing
+			Me._UsrCad_alc_J = Nothing
+			Me._DtCad_alc_J = Nothing
+			Me._TipoValor_alc_J = Nothing
+			Me._Obra_alc_J = Nothing
+			Me._Num_alc_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -375,6 +375,10 @@ Public MustInherit Class _AmbInsApoFunc
 		
 		Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumAmbTrF_AmbIAF_J = Nothing
+            _NumCapRH_AmbIAF_J = Nothing
+            _NumExpRFun_AmbIAF_J = Nothing
+            _NumInsApFunc_AmbIAF_J = Nothing
         End Sub
 		
         Public Function AddJoinCondition( FromJoinClause As JoinClause , ColumnParameter as UAUADODB.Parameter , Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal ) As DAL.JoinCondition

@@ -760,6 +760,10 @@ Public MustInherit Class _AmbTrabalhoGeral
 		End Sub
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodAmbTr_ambTraGer_J = Nothing
+			Me._Nome_ambTraGer_J = Nothing
+			Me._UsrAlt_ambTraGer_J = Nothing
+			Me._DataAlt_ambTraGer_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
 

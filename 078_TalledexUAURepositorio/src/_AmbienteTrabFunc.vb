@@ -584,6 +584,17 @@ Public Class JoinClause
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_AmbTrF_J = Nothing
+			_NumCapRH_AmbTrF_J = Nothing
+			_NumExpRFun_AmbTrF_J = Nothing
+			_CodAmbTr_AmbTrF_J = Nothing
+			_EmpObr_AmbTrF_J = Nothing
+			_CodObr_AmbTrF_J = Nothing
+			_DescAtividade_AmbTrF_J = Nothing
+			_AtInat_AmbTrF_J = Nothing
+			_Anexos_AmbTrF_J = Nothing
+			_DataAlt_AmbTrF_J = Nothing
+			_UsrAlt_AmbTrF_J = Nothing
 		End Sub
 		
 		''' <summary>

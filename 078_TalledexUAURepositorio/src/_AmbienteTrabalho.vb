@@ -617,6 +617,17 @@ Public MustInherit Class _AmbienteTrabalho
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_AmbTr_J = Nothing
+            Me._EmpObr_AmbTr_J = Nothing
+            Me._CodObr_AmbTr_J = Nothing
+            Me._Descricao_AmbTr_J = Nothing
+            Me._TipoLocal_AmbTr_J = Nothing
+            Me._UsrAlt_AmbTr_J = Nothing
+            Me._DataAlt_AmbTr_J = Nothing
+            Me._InicioValidade_AmbTr_J = Nothing
+            Me._TerminoValidade_AmbTr_J = Nothing
+            Me._EmpresaTerc_AmbTr_J = Nothing
+            Me._ObraTerc_AmbTr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(

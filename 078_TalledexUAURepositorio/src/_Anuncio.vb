@@ -663,6 +663,14 @@ Public MustInherit Class _Anuncio
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_anu_J = Nothing
+            Me._CodDvg_anu_J = Nothing
+            Me._UsrCad_anu_J = Nothing
+            Me._DataCad_anu_J = Nothing
+            Me._DataAnuncio_anu_J = Nothing
+            Me._Medida_anu_J = Nothing
+            Me._ValTotal_anu_J = Nothing
+            Me._ArqGerado_anu_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1599,6 +1599,20 @@ End Sub
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear
+            Me._Empresa_apl_J = Nothing
+            Me._Banco_apl_J = Nothing
+            Me._Conta_apl_J = Nothing
+            Me._NumAplic_apl_J = Nothing
+            Me._Obs_apl_J = Nothing
+            Me._DataCad_apl_J = Nothing
+            Me._UsrCad_apl_J = Nothing
+            Me._DataVenc_apl_J = Nothing
+            Me._DataVencFatal_apl_J = Nothing
+            Me._CodCategAplic_apl_J = Nothing
+            Me._CodTipoApl_apl_J = Nothing
+            Me._Obra_apl_J = Nothing
+            Me._Status_apl_J = Nothing
+            Me._Agencia_apl_J = Nothing
         End Sub
  
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, 

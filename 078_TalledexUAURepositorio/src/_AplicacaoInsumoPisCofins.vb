@@ -1105,6 +1105,11 @@ Public MustInherit Class _AplicacaoInsumoPisCofins
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_aipc_J = Nothing
+            _PorcPis_aipc_J = Nothing
+            _PorcCofins_aipc_J = Nothing
+            _NumSTPis_aipc_J = Nothing
+            _NumSTCofins_aipc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _AplicacaoInsumoPisCofins.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2758,6 +2758,34 @@ Public MustInherit Class _AplicacaoProdInsumo : Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_api_J = Nothing
+            _Tipo_api_J = Nothing
+            _Descr_api_J = Nothing
+            _SufixoCFOP_api_J = Nothing
+            _IpiIncideICMS_api_J = Nothing
+            _NumSTIcms_api_J = Nothing
+            _NumSTIpi_api_J = Nothing
+            _CreditaIPI_api_J = Nothing
+            _DebitaIPI_api_J = Nothing
+            _CodNatOper_api_J = Nothing
+            _NaturezaCredito_api_J = Nothing
+            _TipoCredito_api_J = Nothing
+            _ModalidadeBaseICMS_api_J = Nothing
+            _ModalidadeBaseICMSST_api_J = Nothing
+            _MotivoDesoneracaoICMS_api_J = Nothing
+            _AtInat_api_J = Nothing
+            _UsrCad_api_J = Nothing
+            _DataCad_api_J = Nothing
+            _UsoPara_api_J = Nothing
+            _OrigemProduto_api_J = Nothing
+            _NumCSOSN_api_J = Nothing
+            _CreditaICMS_api_J = Nothing
+            _NumSTCBSIBS_api_J = Nothing
+            _NumClassTrib_api_J = Nothing
+            _PorcentReducaoCBS_api_J = Nothing
+            _PorcentReducaoIBS_api_J = Nothing
+            _NumSTCBSIBSReg_api_J = Nothing
+            _NumClassTribReg_api_J = Nothing
         End Sub
 
         ''' <summary>

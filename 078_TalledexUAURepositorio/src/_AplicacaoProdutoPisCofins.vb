@@ -1309,11 +1309,20 @@ Public MustInherit Class _AplicacaoProdutoPisCofins
 
         ''' <summary>
         ''' Removes every condition of this join, including those added through the column
-        ''' properties. The cached fields of this JoinClause still point to the removed
-        ''' conditions.
+        ''' properties. The cached fields of this JoinClause are also set back to Nothing,
+        ''' so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_appc_J = Nothing
+            _RegTributario_appc_J = Nothing
+            _PorcPis_appc_J = Nothing
+            _PorcCofins_appc_J = Nothing
+            _NumSTPisOper_appc_J = Nothing
+            _NumSTCofinsOper_appc_J = Nothing
+            _NumSTPisFin_appc_J = Nothing
+            _NumSTCofinsFin_appc_J = Nothing
+            _IncidenciaTributaria_appc_J = Nothing
         End Sub
 
         '

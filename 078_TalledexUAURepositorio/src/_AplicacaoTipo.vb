@@ -935,6 +935,11 @@ Public MustInherit Class _AplicacaoTipo
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodTipoApl_aplt_J = Nothing
+			Me._Descr_aplt_J = Nothing
+			Me._CodMovAplic_aplt_J = Nothing
+			Me._CodMovResg_aplt_J = Nothing
+			Me._CodMovRend_aplt_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -427,6 +427,9 @@ Partial Public MustInherit Class _ApplMapaProrata
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_appl_J = Nothing
+            _Num_mapaprorata_J = Nothing
+            _Num_mapaproratappr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1235,6 +1235,16 @@ Partial Public MustInherit Class _AprovEmissao
 		
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_apv_J = Nothing
+            Me._NumProc_apv_J = Nothing
+            Me._NumParc_apv_J = Nothing
+            Me._Obra_apv_J = Nothing
+            Me._Quem_apv_J = Nothing
+            Me._DataAprov_apv_J = Nothing
+            Me._CodCargo_apv_J = Nothing
+            Me._CodDep_apv_J = Nothing
+            Me._NumJusAprov_apv_J = Nothing
+            Me._Num_apv_J = Nothing
         End Sub
 		
         ''' <summary>

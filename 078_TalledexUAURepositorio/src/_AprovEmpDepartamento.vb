@@ -250,6 +250,9 @@ Partial Public MustInherit Class _AprovEmpDepartamento
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodDep_ApEmpDep_J = Nothing
+            _Sequencia_ApEmpDep_J = Nothing
+            _Num_ApEmpDep_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause,Byval ColumnParameter as Parameter,Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.EQUAL ) as JoinCondition
             Dim Condition as JoinCondition

@@ -1063,6 +1063,13 @@ Partial Public MustInherit Class _AprovacaoAcordoCorporativo
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            m_Num_aac_J = Nothing
+            m_NumAc_aac_J = Nothing
+            m_UsrAprov_aac_J = Nothing
+            m_DataAprov_aac_J = Nothing
+            m_CodCargo_aac_J = Nothing
+            m_NumJusAprov_aac_J = Nothing
+            m_CodDep_aac_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1350,6 +1350,14 @@ Public MustInherit Class _AprovacaoCaixaObra
 		   
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ApCx_J = Nothing
+			Me._Num_SolCx_J = Nothing
+			Me._NumProc_ApCx_J = Nothing
+			Me._EmpresaProc_ApCx_J = Nothing
+			Me._ObraProc_ApCx_J = Nothing
+			Me._Usuario_ApCx_J = Nothing
+			Me._Status_ApCx_J = Nothing
+			Me._Data_ApCx_J = Nothing
 		End Sub
 
 

@@ -620,6 +620,14 @@ Public MustInherit Class _AprovacaoContrato
 
         	Protected Sub ClearJoinConditions()
         		Me._joinparameter.JoinConditions.Clear() 
+        		Me._Empresa_ApCont_J = Nothing
+        		Me._CodCont_ApCont_J = Nothing
+        		Me._UsrAprov_ApCont_J = Nothing
+        		Me._DataAprov_ApCont_J = Nothing
+        		Me._CodCargo_ApCont_J = Nothing
+        		Me._CodDep_ApCont_J = Nothing
+        		Me._NumJusAprov_ApCont_J = Nothing
+        		Me._Num_ApCont_J = Nothing
         	End Sub
 			
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -1150,6 +1150,15 @@ End If
       ''' </summary>
       Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _Empresa_ApContHist_J = Nothing
+        _CodCont_ApContHist_J = Nothing
+        _Num_ApContHist_J = Nothing
+        _UsrAprov_ApContHist_J = Nothing
+        _DataAprov_ApContHist_J = Nothing
+        _CodCargo_ApContHist_J = Nothing
+        _CodDep_ApContHist_J = Nothing
+        _NumJusAprov_ApContHist_J = Nothing
+        _NumAp_ApContHist_J = Nothing
       End Sub
 ''' <summary>
 ''' Conditions are keyed by the built column name. A second call with the same column

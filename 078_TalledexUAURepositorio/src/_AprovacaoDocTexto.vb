@@ -1279,6 +1279,14 @@ Public MustInherit Class _AprovacaoDocTexto
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumEtc_adt_J = Nothing
+            _NumCons_adt_J = Nothing
+            _NumEcg_adt_J = Nothing
+            _IntExtCons_adt_J = Nothing
+            _IntExtEstrut_adt_J = Nothing
+            _Aprovado_adt_J = Nothing
+            _DataAlt_adt_J = Nothing
+            _UsrAlt_adt_J = Nothing
         End Sub
 
         ''' <summary>

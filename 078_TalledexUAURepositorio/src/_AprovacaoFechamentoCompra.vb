@@ -843,6 +843,16 @@ Public MustInherit Class _AprovacaoFechamentoCompra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_apFC_J = Nothing
+            _Obra_apFC_J = Nothing
+            _NumeroSim_apFC_J = Nothing
+            _NumCot_apFC_J = Nothing
+            _UsrAprov_apFC_J = Nothing
+            _DataAprov_apFC_J = Nothing
+            _CodCargo_apFC_J = Nothing
+            _CodDep_apFC_J = Nothing
+            _NumJusAprov_apFC_J = Nothing
+            _Num_apFC_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -451,6 +451,9 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumLista_alpr_J = Nothing
+            _Usr_alpr_J = Nothing
+            _Data_alpr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -795,6 +795,15 @@ Public MustInherit Class _AprovacaoMedicao
 
     Protected Sub ClearJoinConditions()
       Me._joinparameter.JoinConditions.Clear() 
+      Me._Empresa_apmed_J = Nothing
+      Me._CodCont_apmed_J = Nothing
+      Me._CodMed_apmed_J = Nothing
+      Me._UsrAprov_apmed_J = Nothing
+      Me._DataAprov_apmed_J = Nothing
+      Me._CodCargo_apmed_J = Nothing
+      Me._CodDep_apmed_J = Nothing
+      Me._NumJusAprov_apmed_J = Nothing
+      Me._Num_apmed_J = Nothing
     End Sub     
 					
 		''' <summary>

@@ -1683,6 +1683,17 @@ Public MustInherit Class _AprovacaoPedMat
 
 		Protected Sub ClearJoinConditions
 	       	_joinparameter.JoinConditions.Clear()
+	       	_Empresa_ApPedM_J = Nothing
+	       	_Obra_ApPedM_J = Nothing
+	       	_Insumo_ApPedM_J = Nothing
+	       	_NumPedido_ApPedM_J = Nothing
+	       	_ItemPed_ApPedM_J = Nothing
+	       	_UsrAprov_ApPedM_J = Nothing
+	       	_DataAprov_ApPedM_J = Nothing
+	       	_CodCargo_ApPedM_J = Nothing
+	       	_CodDep_ApPedM_J = Nothing
+	       	_NumJusAprov_ApPedM_J = Nothing
+	       	_Num_ApPedM_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter as UAUADODB.Parameter,  Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

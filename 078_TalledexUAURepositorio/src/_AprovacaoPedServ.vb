@@ -1167,6 +1167,16 @@ Public MustInherit Class _AprovacaoPedServ
 
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_NumPedido_ApPedS_J = Nothing
+				_Empresa_ApPedS_J = Nothing
+				_Obra_ApPedS_J = Nothing
+				_Serv_ApPedS_J = Nothing
+				_UsrAprov_ApPedS_J = Nothing
+				_DataAprov_ApPedS_J = Nothing
+				_CodCargo_ApPedS_J = Nothing
+				_CodDep_ApPedS_J = Nothing
+				_NumJusAprov_ApPedS_J = Nothing
+				_Num_ApPedS_J = Nothing
 			End Sub
 
 			<ComVisible(False)> _

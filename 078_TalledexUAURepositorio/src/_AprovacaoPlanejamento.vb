@@ -864,6 +864,13 @@ Public MustInherit Class _AprovacaoPlanejamento
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumSap_ApPlan_J = Nothing
+			Me._UsrAprov_ApPlan_J = Nothing
+			Me._DataAprov_ApPlan_J = Nothing
+			Me._CodCargo_ApPlan_J = Nothing
+			Me._CodDep_ApPlan_J = Nothing
+			Me._NumJusAprov_ApPlan_J = Nothing
+			Me._Num_ApPlan_J = Nothing
 		End Sub
 
 		''' <summary>

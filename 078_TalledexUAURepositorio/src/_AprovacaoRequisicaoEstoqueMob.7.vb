@@ -50,11 +50,19 @@ Partial Public MustInherit Class _AprovacaoRequisicaoEstoqueMob
 		End Sub
 
 		''' <summary>
-		''' Only the condition dictionary is cleared. The cached condition fields of this class keep
-		''' the objects they already hold.
+		''' The condition dictionary is cleared, and the cached condition fields of this class are
+		''' set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumAprovReqEst_apRest_J = Nothing
+			Me._NumReqEst_apRest_J = Nothing
+			Me._EmpresaReqEst_apRest_J = Nothing
+			Me._ObraReqEst_apRest_J = Nothing
+			Me._ObservacaoReqEst_apRest_J = Nothing
+			Me._AprovadaReqEst_apRest_J = Nothing
+			Me._QuemAprovouReqEst_apRest_J = Nothing
+			Me._DataAprovReqEst_apRest_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -966,6 +966,15 @@ Public MustInherit Class _AprovacaoSimulacao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_apsim_J = Nothing
+			Me._NumSim_apsim_J = Nothing
+			Me._NumCot_apsim_J = Nothing
+			Me._UsrAprov_apsim_J = Nothing
+			Me._DataAprov_apsim_J = Nothing
+			Me._CodCargo_apsim_J = Nothing
+			Me._CodDep_apsim_J = Nothing
+			Me._NumJusAprov_apsim_J = Nothing
+			Me._Num_apsim_J = Nothing
 		End Sub
 
 		''' <summary>

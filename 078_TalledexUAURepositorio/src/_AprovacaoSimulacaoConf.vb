@@ -1381,6 +1381,16 @@ End Function
 
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear
+        _Empresa_apSC_J = Nothing
+        _Obra_apSC_J = Nothing
+        _NumeroSim_apSC_J = Nothing
+        _NumCot_apSC_J = Nothing
+        _UsrAprov_apSC_J = Nothing
+        _DataAprov_apSC_J = Nothing
+        _CodCargo_ApSC_J = Nothing
+        _CodDep_ApSC_J = Nothing
+        _NumJusAprov_apSC_J = Nothing
+        _Num_apSC_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter as UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

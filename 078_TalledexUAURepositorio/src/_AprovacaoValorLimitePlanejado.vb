@@ -1548,6 +1548,16 @@ Private _aggregateClause As AggregateClause = Nothing
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Obra_avlp_J = Nothing
+			_Empresa_avlp_J = Nothing
+			_NumCvlp_avlp_J = Nothing
+			_Num_avlp_J = Nothing
+			_UsrAprov_avlp_J = Nothing
+			_DataAprov_avlp_J = Nothing
+			_ValorPlanejado_avlp_J = Nothing
+			_ValorLimite_avlp_J = Nothing
+			_ValorRealizado_avlp_J = Nothing
+			_TipoControle_avlp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2386,11 +2386,30 @@ Public MustInherit Class _ApuracaoCPRB
             _joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' Empties the conditions on the shared JoinParameter. Any _X_J fields already cached in
-        ''' this wrapper still point to the removed conditions.
+        ''' Empties the conditions on the shared JoinParameter. The _X_J fields cached in this
+        ''' wrapper are also set back to Nothing, so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ApCprb_J = Nothing
+            _CodEmp_ApCprb_J = Nothing
+            _TipoApur_ApCprb_J = Nothing
+            _MesApuracao_ApCprb_J = Nothing
+            _RecBruta_ApCprb_J = Nothing
+            _RecDesonerada_ApCprb_J = Nothing
+            _RecNDesonerada_ApCprb_J = Nothing
+            _Exclucao_ApCprb_J = Nothing
+            _BaseCalculo_ApCprb_J = Nothing
+            _ValorCPRB_ApCprb_J = Nothing
+            _IndSubstPatr_ApCprb_J = Nothing
+            _PerRedContrib_ApCprb_J = Nothing
+            _FatorPeriodo_ApCprb_J = Nothing
+            _DtCadastro_ApCprb_J = Nothing
+            _UsrCad_ApCprb_J = Nothing
+            _DtAlteracao_ApCprb_J = Nothing
+            _UsrAlt_ApCprb_J = Nothing
+            _Adicao_ApCprb_J = Nothing
+            _PerRedContribAutomatico_ApCprb_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

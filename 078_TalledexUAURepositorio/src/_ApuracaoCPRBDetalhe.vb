@@ -797,6 +797,22 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ApCprbD_J = Nothing
+            _NumAp_ApCprbD_J = Nothing
+            _CodEmp_ApCprbD_J = Nothing
+            _NumInscEstab_ApCprbD_J = Nothing
+            _TipoInscEstab_ApCprbD_J = Nothing
+            _RecBruta_ApCprbD_J = Nothing
+            _RecDesonerada_ApCprbD_J = Nothing
+            _RecNDesonerada_ApCprbD_J = Nothing
+            _Exclucao_ApCprbD_J = Nothing
+            _BaseCalculo_ApCprbD_J = Nothing
+            _Aliquota_ApCprbD_J = Nothing
+            _ValorCPRB_ApCprbD_J = Nothing
+            _CodAtividade_ApCprbD_J = Nothing
+            _Desonerada_ApCprbD_J = Nothing
+            _Adicao_ApCprbD_J = Nothing
+            _GerarRetificacaoReinf_ApCprbD_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -477,6 +477,11 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._Num_ApCprbNF_J = Nothing
+Me._NumApCprbD_ApCprbNF_J = Nothing
+Me._EmpresaNF_ApCprbNF_J = Nothing
+Me._NumNF_ApCprbNF_J = Nothing
+Me._ValorTotNota_ApCprbNF_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause as _ApuracaoCPRBNotasFiscais.JoinClause, ByVal ColumnParameter as uauadodb.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -1660,6 +1660,18 @@ Partial Public MustInherit Class _ApuracaoDifAliqICMS
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_apd_J = Nothing
+            Me._Empresa_apd_J = Nothing
+            Me._Data_apd_J = Nothing
+            Me._Tipo_apd_J = Nothing
+            Me._ValContabil_apd_J = Nothing
+            Me._ValDiferenca_apd_J = Nothing
+            Me._UsrCad_apd_J = Nothing
+            Me._DataCad_apd_J = Nothing
+            Me._NumCimp_apd_J = Nothing
+            Me._EmpresaProc_apd_J = Nothing
+            Me._ObraProc_apd_J = Nothing
+            Me._NumProc_apd_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,

@@ -507,6 +507,44 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
             ' After this, AddJoinCondition misses its lookup for every key and creates new
             ' conditions, even for columns that were joined before.
             _joinparameter.JoinConditions.Clear()
+            _Num_aic_J = Nothing
+            _Empresa_aic_J = Nothing
+            _Ano_aic_J = Nothing
+            _Periodo_aic_J = Nothing
+            _ValTotRecOperacional_aic_J = Nothing
+            _ValTotRecFinanceira_aic_J = Nothing
+            _ValTotOutrasReceitas_aic_J = Nothing
+            _ValTotBaseIRPJ_aic_J = Nothing
+            _PorcAliqIRPJ_aic_J = Nothing
+            _ValIRPJ_aic_J = Nothing
+            _PorcAliqAdicIRPJ_aic_J = Nothing
+            _ValLimiteAdicIRPJ_aic_J = Nothing
+            _ValAdicIRPJ_aic_J = Nothing
+            _ValTotIRPJ_aic_J = Nothing
+            _ValIRRFretido_aic_J = Nothing
+            _ValIRPJpagar_aic_J = Nothing
+            _ValTotBaseCSLL_aic_J = Nothing
+            _PorcAliqCSLL_aic_J = Nothing
+            _ValCSLL_aic_J = Nothing
+            _ValCSLLretida_aic_J = Nothing
+            _ValCSLLpagar_aic_J = Nothing
+            _UsrCad_aic_J = Nothing
+            _DataCad_aic_J = Nothing
+            _NumCimpIRPJ_aic_J = Nothing
+            _NumCimpCSLL_aic_J = Nothing
+            _ValTotExclusao_aic_J = Nothing
+            _ValTotCreditoIRPJ_aic_J = Nothing
+            _ValTotCreditoCSLL_aic_J = Nothing
+            _ValAcumuladoCreditoIRPJ_aic_J = Nothing
+            _ValAcumuladoCreditoCSLL_aic_J = Nothing
+            _ValCreditoPeriodoIRPJ_aic_J = Nothing
+            _ValCreditoPeriodoCSLL_aic_J = Nothing
+            _CapIRRFRetido_aic_J = Nothing
+            _CapIRPJTotal_aic_J = Nothing
+            _CapIRPJCredito_aic_J = Nothing
+            _CapCSLLRetida_aic_J = Nothing
+            _CapCSLLTotal_aic_J = Nothing
+            _CapCSLLCredito_aic_J = Nothing
         End Sub
 
         ''' <summary>

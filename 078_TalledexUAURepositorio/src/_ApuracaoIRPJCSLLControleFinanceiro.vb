@@ -1544,10 +1544,20 @@ Public MustInherit Class _ApuracaoIRPJCSLLControleFinanceiro
 
         ''' <summary>
         ''' Removes every condition of this join, including those cached in the _J fields, which
-        ''' still return the removed objects.
+        ''' are also set back to Nothing, so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_aiccf_J = Nothing
+            _NumAicv_aiccf_J = Nothing
+            _Empresa_aiccf_J = Nothing
+            _Banco_aiccf_J = Nothing
+            _Conta_aiccf_J = Nothing
+            _NumEs_aiccf_J = Nothing
+            _EntSaiEs_aiccf_J = Nothing
+            _ValRecFinanceira_aiccf_J = Nothing
+            _ValOutrasReceitas_aiccf_J = Nothing
+            _ValEstorno_aiccf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.EQUAL) As Talledex.UAU.DAL.JoinCondition

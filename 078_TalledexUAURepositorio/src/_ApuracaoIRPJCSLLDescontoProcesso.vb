@@ -1153,6 +1153,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLDescontoProcesso
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_aicdp_J = Nothing
+            Me._NumAicv_aicdp_J = Nothing
+            Me._EmpresaProc_aicdp_J = Nothing
+            Me._ObraProc_aicdp_J = Nothing
+            Me._NumProc_aicdp_J = Nothing
+            Me._NumParc_aicdp_J = Nothing
+            Me._ValRecFinanceira_aicdp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _ApuracaoIRPJCSLLDescontoProcesso.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

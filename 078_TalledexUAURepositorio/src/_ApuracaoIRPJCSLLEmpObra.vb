@@ -1126,6 +1126,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLEmpObra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_aiceo_J = Nothing
+            _NumAic_aiceo_J = Nothing
+            _Empresa_aiceo_J = Nothing
+            _Obra_aiceo_J = Nothing
+            _PorcReceita_aiceo_J = Nothing
+            _ValIRPJpagar_aiceo_J = Nothing
+            _ValCSLLpagar_aiceo_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1037,6 +1037,14 @@ Public MustInherit Class _ApuracaoIRPJCSLLLancamentoContabil
 
 				Protected Sub ClearJoinConditions()
 					Me._joinparameter.JoinConditions.Clear()
+					Me._Num_aiclc_J = Nothing
+					Me._Empresa_aiclc_J = Nothing
+					Me._NumAicv_aiclc_J = Nothing
+					Me._Conta_aiclc_J = Nothing
+					Me._NumMsc_aiclc_J = Nothing
+					Me._AnoPlc_aiclc_J = Nothing
+					Me._ValRecFinanceira_aiclc_J = Nothing
+					Me._ValOutrasReceitas_aiclc_J = Nothing
 				End Sub
 
 				Public Function AddJoinCondition(ByVal FromJoinClause As _ApuracaoIRPJCSLLLancamentoContabil.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

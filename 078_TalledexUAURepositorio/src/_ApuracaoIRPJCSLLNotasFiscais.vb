@@ -1471,6 +1471,16 @@ Public ReadOnly Property Joins() As JoinsProxy
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_aicnf_J = Nothing
+            _NumAicv_aicnf_J = Nothing
+            _EmpresaNF_aicnf_J = Nothing
+            _NumNF_aicnf_J = Nothing
+            _EmpresaVend_aicnf_J = Nothing
+            _NumVend_aicnf_J = Nothing
+            _ObraVend_aicnf_J = Nothing
+            _ValRecOperacional_aicnf_J = Nothing
+            _ValRecFinanceira_aicnf_J = Nothing
+            _ValOutrasReceitas_aicnf_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition
 

@@ -1284,6 +1284,13 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Num_aicreo_J = Nothing
+		_NumAicr_aicreo_J = Nothing
+		_Empresa_aicreo_J = Nothing
+		_Obra_aicreo_J = Nothing
+		_PorcResultado_aicreo_J = Nothing
+		_ValIRPJpagar_aicreo_J = Nothing
+		_ValCSLLpagar_aicreo_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -720,6 +720,11 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealPagamento
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_aicrp_J = Nothing
+            Me._Obra_aicrp_J = Nothing
+            Me._NumProc_aicrp_J = Nothing
+            Me._NumAicr_aicrp_J = Nothing
+            Me._Tipo_aicrp_J = Nothing
 
         End Sub
         

@@ -1570,6 +1570,16 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealValor
 		
 		protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_aicrv_J = Nothing
+			_NumAicr_aicrv_J = Nothing
+			_Empresa_aicrv_J = Nothing
+			_ValResultado_aicrv_J = Nothing
+			_ValAdicoesIRPJ_aicrv_J = Nothing
+			_ValAdicoesCSLL_aicrv_J = Nothing
+			_ValExclusoesIRPJ_aicrv_J = Nothing
+			_ValExclusoesCSLL_aicrv_J = Nothing
+			_ValCreditoIRRF_aicrv_J = Nothing
+			_ValCreditoCSLL_aicrv_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -1572,6 +1572,15 @@ Public MustInherit Class _ApuracaoIRPJCSLLTransfBco
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_aictb_J = Nothing
+            _NumAicv_aictb_J = Nothing
+            _EmpresaTb_aictb_J = Nothing
+            _NumDocTb_aictb_J = Nothing
+            _DataTb_aictb_J = Nothing
+            _BcoDebTb_aictb_J = Nothing
+            _ContaDebTb_aictb_J = Nothing
+            _ValRecFinanceira_aictb_J = Nothing
+            _ValOutrasReceitas_aictb_J = Nothing
         End Sub
 
         ''' <summary>

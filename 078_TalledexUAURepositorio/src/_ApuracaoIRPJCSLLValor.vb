@@ -1997,6 +1997,28 @@ Public MustInherit Class _ApuracaoIRPJCSLLValor
 
             Protected Sub ClearJoinConditions()
                 Me._joinparameter.JoinConditions.Clear()
+                Me._Num_aicv_J = Nothing
+                Me._NumAic_aicv_J = Nothing
+                Me._Mes_aicv_J = Nothing
+                Me._ValRecOperacional_aicv_J = Nothing
+                Me._ValRecFinanceira_aicv_J = Nothing
+                Me._PorcBaseIRPJ_aicv_J = Nothing
+                Me._PorcBaseCSLL_aicv_J = Nothing
+                Me._ValOutrasReceitas_aicv_J = Nothing
+                Me._ValBaseIRPJ_aicv_J = Nothing
+                Me._ValBaseCSLL_aicv_J = Nothing
+                Me._ValExclusao_aicv_J = Nothing
+                Me._ValEstorno_aicv_J = Nothing
+                Me._ValRecOperacionalAcumulada_aicv_J = Nothing
+                Me._ValLimiteAcumulado_aicv_J = Nothing
+                Me._ValRecOperacionalNormal_aicv_J = Nothing
+                Me._ValRecOperacionalExcedente_aicv_J = Nothing
+                Me._PorcBaseIRPJExcedente_aicv_J = Nothing
+                Me._PorcBaseCSLLExcedente_aicv_J = Nothing
+                Me._ValBaseOperacionalNormalIRPJ_aicv_J = Nothing
+                Me._ValBaseOperacionalNormalCSLL_aicv_J = Nothing
+                Me._ValBaseOperacionalExcedenteIRPJ_aicv_J = Nothing
+                Me._ValBaseOperacionalExcedenteCSLL_aicv_J = Nothing
             End Sub
 
             ''' <summary>

@@ -1019,6 +1019,15 @@ Public MustInherit Class _ApuracaoIRPJCSLLVendas
 		End Sub
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_aicvd_J = Nothing
+			_NumAicv_aicvd_J = Nothing
+			_EmpresaVend_aicvd_J = Nothing
+			_ValRecOperacional_aicvd_J = Nothing
+			_ValRecFinanceira_aicvd_J = Nothing
+			_ObraVend_aicvd_J = Nothing
+			_ValOutrasReceitas_aicvd_J = Nothing
+			_NumVend_aicvd_J = Nothing
+			_ValExclusao_aicvd_J = Nothing
 		End Sub
 		''' <summary>
 		''' Conditions are keyed by column name. The key is bare when FromJoinClause is Nothing and

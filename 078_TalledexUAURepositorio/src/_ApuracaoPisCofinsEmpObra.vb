@@ -1134,6 +1134,13 @@ Public MustInherit Class _ApuracaoPisCofinsEmpObra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _EmpresaApc_apceo_J = Nothing
+            _DataApc_apceo_J = Nothing
+            _EmpresaFilha_apceo_J = Nothing
+            _Obra_apceo_J = Nothing
+            _PorcReceita_apceo_J = Nothing
+            _ValPIS_apceo_J = Nothing
+            _ValCOFINS_apceo_J = Nothing
         End Sub
 
         Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As UAU.DAL.WhereParameter.Operand = UAU.DAL.WhereParameter.Operand.Equal) As UAU.DAL.JoinCondition

@@ -895,6 +895,12 @@ Public MustInherit Class _ApuracaoPisCofinsPagamento
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_EmpresaApc_apcp_J = Nothing
+			_DataApc_apcp_J = Nothing
+			_Tipo_apcp_J = Nothing
+			_EmpresaProc_apcp_J = Nothing
+			_ObraProc_apcp_J = Nothing
+			_NumProc_apcp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter as Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1039,6 +1039,21 @@ End Class
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_NumCapRH_AqF_J = Nothing
+		_DataAnoAq_AqF_J = Nothing
+		_DataIni_AqF_J = Nothing
+		_DataFim_AqF_J = Nothing
+		_QtdeDiasPend_AqF_J = Nothing
+		_Anexos_AqF_J = Nothing
+		_PagarAbono_AqF_J = Nothing
+		_AntecipaDecTerc_AqF_J = Nothing
+		_AbonoAntesDepois_AqF_J = Nothing
+		_AbonoIntegral_AqF_J = Nothing
+		_QtdeDiasTotal_AqF_J = Nothing
+		_DataCad_AqF_J = Nothing
+		_UsrCad_AqF_J = Nothing
+		_DataAlt_AqF_J = Nothing
+		_UsrAlt_AqF_J = Nothing
 	End Sub
 	
 	Public Sub AddResultColumn(ByVal ColumnName as String)

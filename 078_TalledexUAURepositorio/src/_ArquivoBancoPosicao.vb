@@ -1174,6 +1174,13 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Id_abp_J = Nothing
+		Me._Banco_abp_J = Nothing
+		Me._DescricaoCampo_abp_J = Nothing
+		Me._Registro_abp_J = Nothing
+		Me._Segmento_abp_J = Nothing
+		Me._PosicaoInicial_abp_J = Nothing
+		Me._Tamanho_abp_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

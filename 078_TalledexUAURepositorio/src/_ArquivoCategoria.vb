@@ -555,6 +555,9 @@ Public MustInherit Class _ArquivoCategoria
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_arc_J = Nothing
+            _Nome_arc_J = Nothing
+            _NumGru_arc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -312,6 +312,8 @@ Public MustInherit Class _ArquivoCategoriaGrupos
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_acg_J = Nothing
+			Me._Nome_acg_J = Nothing
 		End Sub
 
 		Private _Num_acg_J As JoinCondition = Nothing

@@ -883,6 +883,16 @@ Public MustInherit Class _ArquivoDDA
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_dda_J = Nothing
+            Me._Empresa_dda_J = Nothing
+            Me._Banco_dda_J = Nothing
+            Me._Conta_dda_J = Nothing
+            Me._UsrCad_dda_J = Nothing
+            Me._DataCad_dda_J = Nothing
+            Me._NomeArquivo_dda_J = Nothing
+            Me._LocalArquivo_dda_J = Nothing
+            Me._HeaderArquivo_dda_J = Nothing
+            Me._Processamento_dda_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1007,6 +1007,13 @@ Public MustInherit Class _ArquivoVinculadoConfig
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_avc_J = Nothing
+            Me._ChavePasta_avc_J = Nothing
+            Me._ChaveArquivo_avc_J = Nothing
+            Me._NumAcg_avc_J = Nothing
+            Me._Identificador_avc_J = Nothing
+            Me._OpcaoPasta_avc_J = Nothing
+            Me._OpcaoArquivo_avc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -578,6 +578,17 @@ Public MustInherit Class _ArquivosRetProcessados
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_ID_arp_J = Nothing
+			_NomeArquivo_arp_J = Nothing
+			_OrigemLeitura_arp_J = Nothing
+			_HoraInicio_arp_J = Nothing
+			_HoraFim_arp_J = Nothing
+			_Empresa_arp_J = Nothing
+			_Banco_arp_J = Nothing
+			_UsrLogin_arp_J = Nothing
+			_QtdeLinhas_arp_J = Nothing
+			_TipoCobranca_arp_J = Nothing
+			_NumPadraoCobranca_arp_J = Nothing
 		End Sub		
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As  UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -723,6 +723,20 @@ Public MustInherit Class _Aso
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_Aso_J = Nothing
+            _DataEmissao_Aso_J = Nothing
+            _DataProxExame_Aso_J = Nothing
+            _UsrAlt_Aso_J = Nothing
+            _DataAlt_Aso_J = Nothing
+            _Observacao_Aso_J = Nothing
+            _Anexos_Aso_J = Nothing
+            _TipoExame_Aso_J = Nothing
+            _CRMMedico_Aso_J = Nothing
+            _UFMedico_Aso_J = Nothing
+            _Resultado_Aso_J = Nothing
+            _CRMRespPCMSO_Aso_J = Nothing
+            _UFRespPCMSO_Aso_J = Nothing
+            _Num_Aso_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1195,6 +1195,17 @@ Public MustInherit Class _AsoExames
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_eAso_J = Nothing
+            Me._NumAso_eAso_J = Nothing
+            Me._Numero_eAso_J = Nothing
+            Me._DataExame_eAso_J = Nothing
+            Me._DataAlt_eAso_J = Nothing
+            Me._UsrAlt_eAso_J = Nothing
+            Me._CodTes_eAso_J = Nothing
+            Me._TipoTabTes_eAso_J = Nothing
+            Me._OrdemExame_eAso_J = Nothing
+            Me._IndicativoResultado_eAso_J = Nothing
+            Me._Observacao_eAso_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As [Parameter], Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

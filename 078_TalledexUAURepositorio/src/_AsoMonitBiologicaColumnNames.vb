@@ -2166,6 +2166,23 @@ End Class
        ''' </summary>
        Protected Sub ClearJoinConditions()
            _joinparameter.JoinConditions.Clear()
+           _NumAso_mbAso_J = Nothing
+           _NumCapRH_mbAso_J = Nothing
+           _NumSeq_mbAso_J = Nothing
+           _CodAgenteQuimico_mbAso_J = Nothing
+           _TipoAgenteQuimico_mbAso_J = Nothing
+           _CodAnalise_mbAso_J = Nothing
+           _TipoTabCodAnal_mbAso_J = Nothing
+           _MaterialBiologico_mbAso_J = Nothing
+           _ExpExcessiva_mbAso_J = Nothing
+           _OrdemExame_mbAso_J = Nothing
+           _IndResultado_mbAso_J = Nothing
+           _DataIniMonitoracao_mbAso_J = Nothing
+           _DataFimMonitoracao_mbAso_J = Nothing
+           _CRMRespMonitoracao_mbAso_J = Nothing
+           _UFRespMonitoracao_mbAso_J = Nothing
+           _DataAlt_mbAso_J = Nothing
+           _UsrAlt_mbAso_J = Nothing
        End Sub
 
        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -750,6 +750,12 @@ Private _aggregateClause As AggregateClause = Nothing
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCapRH_rAso_J = Nothing
+			Me._NumAso_rAso_J = Nothing
+			Me._CodRiscos_rAso_J = Nothing
+			Me._TipoRiscos_rAso_J = Nothing
+			Me._DataAlt_rAso_J = Nothing
+			Me._UsrAlt_rAso_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -2418,10 +2418,33 @@ End Sub
 
 		''' <summary>
 		''' This clears every join condition on this JoinParameter, including ones made through the
-		''' TearOff properties. The cached _..._J fields are not cleared.
+		''' TearOff properties. The cached _..._J fields are set back to Nothing too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_atd_J = Nothing
+			Me._CodCateg_atd_J = Nothing
+			Me._Descr_atd_J = Nothing
+			Me._UsrRespon_atd_J = Nothing
+			Me._UsrCad_atd_J = Nothing
+			Me._NumCcm_atd_J = Nothing
+			Me._Status_atd_J = Nothing
+			Me._DataFim_atd_J = Nothing
+			Me._CodPes_atd_J = Nothing
+			Me._RetorAten_atd_J = Nothing
+			Me._Empresa_atd_J = Nothing
+			Me._Obra_atd_J = Nothing
+			Me._ProdUnid_atd_J = Nothing
+			Me._NumPer_atd_J = Nothing
+			Me._DataPrevista_atd_J = Nothing
+			Me._DataCad_atd_J = Nothing
+			Me._ObsCancel_atd_J = Nothing
+			Me._UsrCancel_atd_J = Nothing
+			Me._NumVtwf_atd_J = Nothing
+			Me._Anexos_atd_J = Nothing
+			Me._Reincidente_atd_J = Nothing
+			Me._VlrMaoObra_atd_J = Nothing
+			Me._Tipo_atd_J = Nothing
 		End Sub
 
 		''' <summary>

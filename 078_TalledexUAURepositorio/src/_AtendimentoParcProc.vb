@@ -1358,6 +1358,15 @@ End Sub
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._NumAtd_app_J = Nothing
+				Me._Num_app_J = Nothing
+				Me._EmpresaParcProc_app_J = Nothing
+				Me._ObraParcProc_app_J = Nothing
+				Me._NumProc_app_J = Nothing
+				Me._NumParcProc_app_J = Nothing
+				Me._DataCad_app_J = Nothing
+				Me._UsrCad_app_J = Nothing
+				Me._Origem_app_J = Nothing
 			End Sub
 			
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

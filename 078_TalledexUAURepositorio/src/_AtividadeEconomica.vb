@@ -797,6 +797,12 @@ Public MustInherit Class _AtividadeEconomica
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_aec_J = Nothing
+			_Descricao_aec_J = Nothing
+			_Complemento_aec_J = Nothing
+			_DataCad_aec_J = Nothing
+			_UsrCad_aec_J = Nothing
+			_Anexos_aec_J = Nothing
 		End Sub
 
 		''' <summary>

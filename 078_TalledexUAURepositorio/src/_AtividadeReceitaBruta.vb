@@ -1024,6 +1024,12 @@ Public MustInherit Class _AtividadeReceitaBruta
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_arb_J = Nothing
+            _Descr_arb_J = Nothing
+            _NCM_arb_J = Nothing
+            _UsrCad_arb_J = Nothing
+            _DataCad_arb_J = Nothing
+            _AtInat_arb_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( _

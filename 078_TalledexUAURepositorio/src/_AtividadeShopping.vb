@@ -817,6 +817,14 @@ Me._entity.Query.FlushAggregateParameters()
 
     Protected Sub ClearJoinConditions()
         Me._joinparameter.JoinConditions.Clear()
+        Me._Cod_atvs_J = Nothing
+        Me._Desc_atvs_J = Nothing
+        Me._NumMix_atvs_J = Nothing
+        Me._NumSeg_atvs_J = Nothing
+        Me._Tipo_atvs_J = Nothing
+        Me._AtInat_atvs_J = Nothing
+        Me._DataCad_atvs_J = Nothing
+        Me._UsrCad_atvs_J = Nothing
 
     End Sub
 

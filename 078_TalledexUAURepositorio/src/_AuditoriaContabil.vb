@@ -629,6 +629,12 @@ Public MustInherit Class _AuditoriaContabil
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_audc_J = Nothing
+			_DataVisao_audc_J = Nothing
+			_Tipo_audc_J = Nothing
+			_UsrCad_audc_J = Nothing
+			_DataCad_audc_J = Nothing
+			_UtilizarObraFiscal_audc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -895,6 +895,12 @@ Public MustInherit Class _AuditoriaContabilContaContabil
 
 		protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumAudc_acc_J = Nothing
+			_NumMsc_acc_J = Nothing
+			_Ano_acc_J = Nothing
+			_Conta_acc_J = Nothing
+			_UsrCad_acc_J = Nothing
+			_DataCad_acc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

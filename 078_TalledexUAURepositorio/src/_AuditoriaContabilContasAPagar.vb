@@ -2067,11 +2067,25 @@ Public MustInherit Class _AuditoriaContabilContasAPagar
 
 		''' <summary>
 		''' After clearing, the next tear-off read adds a fresh condition. The per-column caches
-		''' already filled in this instance still refer to the removed conditions.
+		''' of this instance are also set back to Nothing, so column properties get a fresh one.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_acca_J = Nothing
+			Me._Obra_acca_J = Nothing
+			Me._ObraFiscal_acca_J = Nothing
+			Me._NumProc_acca_J = Nothing
+			Me._NumParcProc_acca_J = Nothing
+			Me._CodInsProc_acca_J = Nothing
+			Me._NumAccl_acca_J = Nothing
+			Me._ValorItem_acca_J = Nothing
+			Me._CapItem_acca_J = Nothing
+			Me._DtVencParcProc_acca_J = Nothing
+			Me._DtPagParcProc_acca_J = Nothing
+			Me._VlDocFiscProc_acca_J = Nothing
+			Me._DtDocFiscProc_acca_J = Nothing
+			Me._DocFiscalProc_acca_J = Nothing
 
 		End Sub
 

@@ -918,6 +918,12 @@ Public MustInherit Class _AuditoriaContabilEmpresa
 		''' </summary>
 		Protected Sub ClearJoinConditions() 
 			_joinparameter.JoinConditions.Clear()
+			_NumAudc_ace_J = Nothing
+			_Empresa_ace_J = Nothing
+			_Ano_ace_J = Nothing
+			_NumMsc_ace_J = Nothing
+			_UsrCad_ace_J = Nothing
+			_DataCad_ace_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -941,6 +941,11 @@ Public MustInherit Class _AuditoriaContabilObra
 		  	End Sub
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_NumAudc_aco_J = Nothing
+				_Empresa_aco_J = Nothing
+				_Obra_aco_J = Nothing
+				_UsrCad_aco_J = Nothing
+				_DataCad_aco_J = Nothing
 		    End Sub
 		    
 		    Public Function AddJoinCondition(FromJoinClause As JoinClause,

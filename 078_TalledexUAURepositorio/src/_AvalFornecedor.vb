@@ -1119,6 +1119,31 @@ Public MustInherit Class _AvalFornecedor
 		
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_AvalFor_J = Nothing
+            Me._CodPes_AvalFor_J = Nothing
+            Me._DtFornec_AvalFor_J = Nothing
+            Me._Doc_AvalFor_J = Nothing
+            Me._NotaQualidade_AvalFor_J = Nothing
+            Me._NotaPrazo_AvalFor_J = Nothing
+            Me._NotaAtend_AvalFor_J = Nothing
+            Me._Obs_AvalFor_J = Nothing
+            Me._Resp_AvalFor_J = Nothing
+            Me._NOtaMedia_AvalFor_J = Nothing
+            Me._UsrCad_AvalFor_J = Nothing
+            Me._DtCad_AvalFor_J = Nothing
+            Me._UsrAltAvalFor_J = Nothing
+            Me._DtAltAvalFor_J = Nothing
+            Me._CodResp_AvalFor_J = Nothing
+            Me._Emp_AvalFor_J = Nothing
+            Me._Anexos_AvalFor_J = Nothing
+            Me._Origem_AvalFor_J = Nothing
+            Me._Entregue_AvalFor_J = Nothing
+            Me._Parcela_AvalFor_J = Nothing
+            Me._CodObr_AvalFor_J = Nothing
+            Me._ProcCont_AvalFor_J = Nothing
+            Me._ParcMed_AvalFor_J = Nothing
+            Me._TipoAval_AvalFor_J = Nothing
+            Me._LocalOrigem_AvalFor_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

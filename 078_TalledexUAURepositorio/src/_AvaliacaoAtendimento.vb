@@ -882,6 +882,10 @@ Public MustInherit Class _AvaliacaoAtendimento
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_aa_J = Nothing
+			_Avaliacao_aa_J = Nothing
+			_Descr_aa_J = Nothing
+			_DataCad_aa_J = Nothing
 		End Sub
 
 	 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

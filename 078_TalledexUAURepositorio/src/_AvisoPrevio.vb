@@ -1592,6 +1592,21 @@ End Sub
 Protected Sub ClearJoinConditions()
 
 _joinparameter.JoinConditions.Clear()
+_NumCapRH_AvPr_J = Nothing
+_NumSeq_AvPr_J = Nothing
+_DataAviso_AvPr_J = Nothing
+_DataPrevDeslig_AvPr_J = Nothing
+_TipoRescisao_AvPr_J = Nothing
+_TipoAviso_AvPr_J = Nothing
+_Observacao_AvPr_J = Nothing
+_DataCanc_AvPr_J = Nothing
+_ObservCanc_AvPr_J = Nothing
+_MotivCanc_AvPr_J = Nothing
+_DataAlt_AvPr_J = Nothing
+_UsrAlt_AvPr_J = Nothing
+_Status_AvPr_J = Nothing
+_DataComu_AvPr_J = Nothing
+_MotDesligamento_AvPr_J = Nothing
 
 End Sub
 

@@ -1050,6 +1050,13 @@ End Class
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_brr_J = Nothing
+            Me._NumCid_brr_J = Nothing
+            Me._Desc_brr_J = Nothing
+            Me._UsrCad_brr_J = Nothing
+            Me._DataCad_brr_J = Nothing
+            Me._AtInat_brr_J = Nothing
+            Me._CodigoDNE_brr_J = Nothing
         End Sub
 
         ''' <summary>

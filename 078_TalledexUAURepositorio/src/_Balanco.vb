@@ -1033,6 +1033,13 @@ Public MustInherit Class _Balanco
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumMsc_bal_J = Nothing
+            Me._Ano_bal_J = Nothing
+            Me._Tipo_bal_J = Nothing
+            Me._GrupoAtivoPassivo_bal_J = Nothing
+            Me._BalancoPersonalizado_bal_J = Nothing
+            Me._UsrCad_bal_J = Nothing
+            Me._DataCad_bal_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

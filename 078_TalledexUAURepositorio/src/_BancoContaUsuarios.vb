@@ -699,6 +699,12 @@ Public MustInherit Class _BancoContaUsuarios
 	
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Empresa_BcoCont_J = Nothing
+				Me._Conta_BcoCont_J = Nothing
+				Me._Banco_BcoCont_J = Nothing
+				Me._Usuario_BcoCont_J = Nothing
+				Me._UsrCAd_BcoCont_J = Nothing
+				Me._DataCad_BcoCont_J = Nothing
 			End Sub
 	
 			Public Function AddJoinCondition(ByVal FromJoinClause As _BancoContaUsuarios.JoinClause ,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

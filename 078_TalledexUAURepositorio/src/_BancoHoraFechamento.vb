@@ -793,6 +793,9 @@ End Class
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_bchf_J = Nothing
+			_Numbh_bchf_J = Nothing
+			_MesFechamento_bchf_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, _

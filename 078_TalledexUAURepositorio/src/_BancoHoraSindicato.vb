@@ -1272,6 +1272,16 @@ Public MustInherit Class _BancoHoraSindicato
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_bhs_J = Nothing
+            _CodBch_bhs_J = Nothing
+            _CodSind_bhs_J = Nothing
+            _CodEmp_bhs_J = Nothing
+            _DataInicio_bhs_J = Nothing
+            _DataTermino_bhs_J = Nothing
+            _UsrCad_bhs_J = Nothing
+            _DataCad_bhs_J = Nothing
+            _UsrAlt_bhs_J = Nothing
+            _DataAlt_bhs_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As UAU.DAL.WhereParameter.Operand = UAU.DAL.WhereParameter.Operand.Equal) As DAL.JoinCondition

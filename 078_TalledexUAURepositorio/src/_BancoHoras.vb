@@ -1917,6 +1917,22 @@ Public MustInherit Class _BancoHoras
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_bch_J = Nothing
+            Me._Descricao_bch_J = Nothing
+            Me._InicioVigencia_bch_J = Nothing
+            Me._TerminoVigencia_bch_J = Nothing
+            Me._LimiteHora_bch_J = Nothing
+            Me._QtdeLimiteSaldo_bch_J = Nothing
+            Me._LancAviso_bch_J = Nothing
+            Me._Anexos_bch_J = Nothing
+            Me._ProvDescSaldoInfo_bch_J = Nothing
+            Me._ProvDescDebitoInfo_bch_J = Nothing
+            Me._ProvDescPagto_bch_J = Nothing
+            Me._ProvDescDesconto_bch_J = Nothing
+            Me._UsrCad_bch_J = Nothing
+            Me._DataCad_bch_J = Nothing
+            Me._UsrAlt_bch_J = Nothing
+            Me._DataAlt_bch_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1141,6 +1141,13 @@ Public MustInherit Class _BancoPagamentoEletronico
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Banco_bpe_J = Nothing
+            _Numero_bpe_J = Nothing
+            _Anexos_bpe_J = Nothing
+            _CNAB_bpe_J = Nothing
+            _Descricao_bpe_J = Nothing
+            _Status_bpe_J = Nothing
+            _TipoLayout_pbe_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -415,6 +415,12 @@ Public MustInherit Class _Bancos
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Numero_banco_J = Nothing
+			_Nome_banco_J = Nothing
+			_Obs_banco_J = Nothing
+			_Digito_banco_J = Nothing
+			_Anexos_banco_J = Nothing
+			_PrazoCompRec_banco_J = Nothing
 
 		End Sub
 

@@ -1622,12 +1622,24 @@ Public MustInherit Class _BlocoEmpreend
         End Sub	
 
         ''' <summary>
-        ''' Only the JoinParameter's conditions are cleared. The cached _J fields of this JoinClause
-        ''' keep what they held, so properties read before this call still return their earlier
-        ''' conditions.
+        ''' Clears the JoinParameter's conditions and sets the cached _J fields of this JoinClause
+        ''' back to Nothing, so the next property read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Bloco_J = Nothing
+            _Cod_Bloco_J = Nothing
+            _Descricao_Bloco_J = Nothing
+            _Anexos_Bloco_J = Nothing
+            _DataInicio_Bloco_J = Nothing
+            _DataFim_Bloco_J = Nothing
+            _UsrAlt_Bloco_J = Nothing
+            _DtAlt_Bloco_J = Nothing
+            _DataEntrega_Bloco_J = Nothing
+            _NumSet_Bloco_J = Nothing
+            _NumContEmpree_Bloco_J = Nothing
+            _CodEmpree_Bloco_J = Nothing
+            _Emp_Bloco_J = Nothing
         End Sub	
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause,ByVal ColumnParameter as UAUADODB.Parameter,Optional  ByVal Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -88,12 +88,65 @@ Partial Public MustInherit Class _BoletoConfirmado
 
 
         ''' <summary>
-        ''' Only the join parameter's dictionary is emptied. The per-column fields above keep
-        ''' their objects, so a column property read before the clear still returns its old
-        ''' condition, which is no longer registered and is not registered again.
+        ''' The join parameter's dictionary is emptied, and the fields above are set back to
+        ''' Nothing, so the next read of a column property registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._SeuNum_Bol_J = Nothing
+            Me._Banco_Bol_J = Nothing
+            Me._Num_Bol_J = Nothing
+            Me._NumDoc_Bol_J = Nothing
+            Me._Aceite_Bol_J = Nothing
+            Me._Especie_Bol_J = Nothing
+            Me._Carteira_Bol_J = Nothing
+            Me._EspecieDoc_Bol_J = Nothing
+            Me._AgCodCed_Bol_J = Nothing
+            Me._NossoNum_Bol_J = Nothing
+            Me._ValDesconto_Bol_J = Nothing
+            Me._ValDeducao_Bol_J = Nothing
+            Me._ValMoraMulta_Bol_J = Nothing
+            Me._ValAcrescimo_Bol_J = Nothing
+            Me._ValCobrado_Bol_J = Nothing
+            Me._ValDoc_Bol_J = Nothing
+            Me._DataCorrecao_Bol_J = Nothing
+            Me._UsoBanco_Bol_J = Nothing
+            Me._ClienteVen_Bol_J = Nothing
+            Me._Empresa_Bol_J = Nothing
+            Me._ContaBanco_Bol_J = Nothing
+            Me._BoletoParcial_Bol_J = Nothing
+            Me._LinhaDigitavel_Bol_J = Nothing
+            Me._DataEmis_Bol_J = Nothing
+            Me._DataGera_Bol_J = Nothing
+            Me._NumArq_Bol_J = Nothing
+            Me._LocalPgto_Bol_J = Nothing
+            Me._Instrucao_Bol_J = Nothing
+            Me._CampoLivre_Bol_J = Nothing
+            Me._DataVenc_Bol_J = Nothing
+            Me._ValDiaAtraso_Bol_J = Nothing
+            Me._ValMultaAtraso_Bol_J = Nothing
+            Me._InstrucaoImp_Bol_J = Nothing
+            Me._StatusBanco_Bol_J = Nothing
+            Me._CedenteRemessa_bol_J = Nothing
+            Me._EnviaPorEmail_bol_J = Nothing
+            Me._DataEnvioPorEmail_bol_J = Nothing
+            Me._TipoCobranca_bol_J = Nothing
+            Me._DataReenvioPorEmail_bol_J = Nothing
+            Me._EmpresaPcb_bol_J = Nothing
+            Me._NumPcb_bol_J = Nothing
+            Me._Origem_bol_J = Nothing
+            Me._Agencia_bol_J = Nothing
+            Me._Convenio_bol_J = Nothing
+            Me._TipoInsc_bol_J = Nothing
+            Me._CGC_bol_J = Nothing
+            Me._RegistroOnLine_Bol_J = Nothing
+            Me._OrigemBoleto_bol_J = Nothing
+            Me._DataAlt_bol_J = Nothing
+            Me._Ididc_bol_J = Nothing
+            Me._BoletoBase64_bol_J = Nothing
+            Me._IdUnicoIntermediario_bol_J = Nothing
+            Me._CodigoDeBarras_Bol_J = Nothing
+            Me._IdUnicoCancelamento_bol_J = Nothing
         End Sub
 
 

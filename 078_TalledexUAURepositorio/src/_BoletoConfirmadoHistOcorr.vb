@@ -1198,6 +1198,19 @@ Public MustInherit Class _BoletoConfirmadoHistOcorr
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_bcho_J = Nothing
+			Me._SeuNum_bcho_J = Nothing
+			Me._Banco_bcho_J = Nothing
+			Me._NumBol_bcho_J = Nothing
+			Me._Ocorrencia_bcho_J = Nothing
+			Me._TipoMovimento_bcho_J = Nothing
+			Me._ClienteVen_bcho_J = Nothing
+			Me._Empresa_bcho_J = Nothing
+			Me._ContaBanco_bcho_J = Nothing
+			Me._TipoCobranca_bcho_J = Nothing
+			Me._NomeArquivo_bcho_J = Nothing
+			Me._DataCad_bcho_J = Nothing
+			Me._UsrCad_bcho_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -491,6 +491,9 @@ Public MustInherit Class _BoletoConfirmadoHistOcorrMotivo
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumBcho_bchm_J = Nothing
+            _Num_bchm_J = Nothing
+            _CodigoMotivo_bchm_J = Nothing
         End Sub
 
 

@@ -1747,6 +1747,19 @@ Public MustInherit Class _BoletoConfirmadoSplit
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_bcs_J = Nothing
+            _SeuNum_bcs_J = Nothing
+            _Banco_bcs_J = Nothing
+            _NumBol_bcs_J = Nothing
+            _CodPes_bcs_J = Nothing
+            _TipoRateio_bcs_J = Nothing
+            _Agencia_bcs_J = Nothing
+            _Conta_bcs_J = Nothing
+            _Valor_bcs_J = Nothing
+            _ValorLiquido_bcs_J = Nothing
+            _Ocorrencia_bcs_J = Nothing
+            _DataCredito_bcs_J = Nothing
+            _ValorCredito_bcs_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _BoletoConfirmadoSplit.JoinClause,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1597,6 +1597,17 @@ Partial Public MustInherit Class _BoletoHibrido
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _ID_bhc_J = Nothing
+            _Banco_bhc_J = Nothing
+            _SeuNum_bhc_J = Nothing
+            _TxId_bhc_J = Nothing
+            _PixCopiaCola_bhc_J = Nothing
+            _ChavePixEmissor_bhc_J = Nothing
+            _DataCadastro_bhc_J = Nothing
+            _UsuarioCadastro_bhc_J = Nothing
+            _ClienteBol_bhc_J = Nothing
+            _EmpresaPixEmissor_bhc_J = Nothing
+            _NumPadraoCob__bhc_J = Nothing
         End Sub
 
         ''' <summary>

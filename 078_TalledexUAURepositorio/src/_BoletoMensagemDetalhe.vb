@@ -440,6 +440,11 @@ Public MustInherit Class _BoletoMensagemDetalhe
 		
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._BancoBol_bmd_J = Nothing
+            Me._SeuNumBol_bmd_J = Nothing
+            Me._Num_bmd_J = Nothing
+            Me._Mensagem_bmd_J = Nothing
+            Me._CampoValor_bmd_J = Nothing
         End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

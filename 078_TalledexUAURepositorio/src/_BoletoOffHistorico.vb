@@ -786,6 +786,12 @@ Public MustInherit Class _BoletoOffHistorico
         Protected Overloads Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_bhist_J = Nothing
+            Me._SeuNum_bhist_J = Nothing
+            Me._Banco_bhist_J = Nothing
+            Me._DataAlt_bhist_J = Nothing
+            Me._DataVencHist_bhist_J = Nothing
+            Me._ValDocHist_bhist_J = Nothing
 
         End Sub
 

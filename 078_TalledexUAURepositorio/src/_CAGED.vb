@@ -1031,6 +1031,16 @@ Public MustInherit Class _CAGED
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_caged_J = Nothing
+            Me._Data_caged_J = Nothing
+            Me._TipoEnvio_caged_J = Nothing
+            Me._DataAdmissao_caged_J = Nothing
+            Me._DataEnvio_caged_J = Nothing
+            Me._UsrEnvio_caged_J = Nothing
+            Me._Empresa_Caged_J = Nothing
+            Me._Obra_caged_J = Nothing
+            Me._SequenciaEtx_caged_J = Nothing
+            Me._Sequencia_caged_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

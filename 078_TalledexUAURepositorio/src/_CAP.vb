@@ -463,6 +463,11 @@ Public MustInherit Class _CAP
     
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_cger_J = Nothing
+            _Desc_cger_J = Nothing
+            _TipoCap_Cger_J = Nothing
+            _AtInat_cger_J = Nothing
+            _Anexos_Cger_J = Nothing
         End Sub
               
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,ByVal ColumnParameter As Parameter,

@@ -500,12 +500,59 @@ Partial Public MustInherit Class _CAT
         End Sub
 
         ''' <summary>
-        ''' Empties only the dictionary. The _J fields below keep the conditions they cached, so a
-        ''' property read after this returns the earlier object, which is no longer in
-        ''' JoinConditions. A TearOff read instead creates and registers a fresh one.
+        ''' Empties the dictionary and sets the _J fields below back to Nothing, so a property
+        ''' read after this goes through TearOff, which creates and registers a fresh condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_cat_J = Nothing
+            Me._HoraAcidente_cat_J = Nothing
+            Me._HoraTrabAntes_cat_J = Nothing
+            Me._TipoAcidente_cat_J = Nothing
+            Me._Tipo_cat_J = Nothing
+            Me._CodGerAcid_cat_J = Nothing
+            Me._TipoGerAcid_cat_J = Nothing
+            Me._IndObito_cat_J = Nothing
+            Me._IndComunicPolicia_cat_J = Nothing
+            Me._TipoLocalAcid_cat_J = Nothing
+            Me._DescLocalAcid_cat_J = Nothing
+            Me._NumBrrLocalAcid_cat_J = Nothing
+            Me._NumLogrLocalAcid_cat_J = Nothing
+            Me._DataAtendAtestado_cat_J = Nothing
+            Me._HoraAtendAtestado_cat_J = Nothing
+            Me._IndInternacao_cat_J = Nothing
+            Me._DurTratamento_cat_J = Nothing
+            Me._IndAfastamento_cat_J = Nothing
+            Me._DiagProvavel_cat_J = Nothing
+            Me._CodCID_cat_J = Nothing
+            Me._CRMMedico_cat_J = Nothing
+            Me._UFMedico_cat_J = Nothing
+            Me._Observacao_cat_J = Nothing
+            Me._NumCatOrigem_cat_J = Nothing
+            Me._DataAlt_cat_J = Nothing
+            Me._UsrAlt_cat_J = Nothing
+            Me._DataAcidente_Cat_J = Nothing
+            Me._NumEnd_cat_J = Nothing
+            Me._Anexos_cat_J = Nothing
+            Me._CodLesao_cat_J = Nothing
+            Me._TipoLesao_cat_J = Nothing
+            Me._CatEmitida_cat_J = Nothing
+            Me._ObservEmitente_cat_J = Nothing
+            Me._DescCompLesao_cat_J = Nothing
+            Me._DataObito_cat_J = Nothing
+            Me._EmpLocAcid_cat_J = Nothing
+            Me._CodParteAtingida_Cat_J = Nothing
+            Me._TipoTabParteAtingida_Cat_J = Nothing
+            Me._Lateralidade_cat_J = Nothing
+            Me._CodAgenteCausador_Cat_J = Nothing
+            Me._TipoTabAgenteCausador_Cat_J = Nothing
+            Me._DscLograd_cat_J = Nothing
+            Me._CodPais_Cat_J = Nothing
+            Me._TipoTabPais_Cat_J = Nothing
+            Me._CodPostal_cat_J = Nothing
+            Me._ObraLocAcid_Cat_J = Nothing
+            Me._DataReferencia_cat_J = Nothing
+            Me._Num_cat_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter _
@@ -544,7 +591,7 @@ Partial Public MustInherit Class _CAT
         Public ReadOnly Property NumCapRH_cat() As JoinCondition
             Get
                 ' Nothing stays Nothing only until the first read, so each of these properties
-                ' calls the TearOff at most once per clause.
+                ' calls the TearOff at most once until ClearJoinConditions resets the field.
                 If _NumCapRH_cat_J Is Nothing Then
                     _NumCapRH_cat_J = TearOff.NumCapRH_cat
                 End If

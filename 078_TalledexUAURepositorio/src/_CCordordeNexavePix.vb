@@ -632,6 +632,13 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_cpix_J = Nothing
+		Me._Banco_cpix_J = Nothing
+		Me._Conta_cpix_J = Nothing
+		Me._Chave_cpix_J = Nothing
+		Me._TipoChave_cpix_J = Nothing
+		Me._UsrCad_cpix_J = Nothing
+		Me._DataCad_cpix_J = Nothing
 	End Sub
 
 	#Region "Where Clause"

@@ -1132,6 +1132,26 @@ End Function
 
 		Protected Sub ClearJoinConditions()
                Me._joinparameter.JoinConditions.Clear()
+               Me._Numero_banco_J = Nothing
+               Me._Conta_banco_J = Nothing
+               Me._Empresa_banco_J = Nothing
+               Me._Descri_banco_J = Nothing
+               Me._Agencia_banco_J = Nothing
+               Me._Tipo_banco_J = Nothing
+               Me._ConciliaAut_banco_J = Nothing
+               Me._AtInat_banco_J = Nothing
+               Me._Anexos_banco_J = Nothing
+               Me._Razaoccorrente_banco_J = Nothing
+               Me._DiasExpiracaoBoleto_banco_J = Nothing
+               Me._UtilizaRiscoSacado_banco_J = Nothing
+               Me._DiasAntecedenciaRiscoSacado_banco_J = Nothing
+               Me._UsrCad_banco_J = Nothing
+               Me._DataCad_banco_J = Nothing
+               Me._DataAbertura_banco_J = Nothing
+               Me._DataFechamento_banco_J = Nothing
+               Me._Obs_banco_J = Nothing
+               Me._DDA_Banco_J = Nothing
+               Me._AplicacaoAutomatica_Banco_J = Nothing
 
                Return
 		End Sub

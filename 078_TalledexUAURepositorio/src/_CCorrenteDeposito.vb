@@ -409,6 +409,11 @@ Public MustInherit Class _CCorrenteDeposito
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ccd_J = Nothing
+            _NumeroBanco_ccd_J = Nothing
+            _Conta_ccd_J = Nothing
+            _ContaDep_ccd_J = Nothing
+            _ChavePixDep_ccd_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,

@@ -1506,9 +1506,19 @@ Public MustInherit Class _CCorrenteFaixaNum
 			_joinparameter.ClearResultColumnFromJoinedTable()
 		End Sub
 		Protected Sub ClearJoinConditions()
-			' This removes every join condition, including those still cached in this
-			' wrapper's fields. Those cached objects are then no longer part of the join.
+			' This removes every join condition, including those cached in this
+			' wrapper's fields, and then sets those fields back to Nothing.
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_cfn_J = Nothing
+			_Banco_cfn_J = Nothing
+			_ContaBanco_cfn_J = Nothing
+			_TipoCobrancaCbp_cfn_J = Nothing
+			_FaixaInicial_cfn_J = Nothing
+			_FaixaFinal_cfn_J = Nothing
+			_NumAviso_cfn_J = Nothing
+			_UsrCad_cfn_J = Nothing
+			_DataCad_cfn_J = Nothing
+			_Num_cfn_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim Column As String

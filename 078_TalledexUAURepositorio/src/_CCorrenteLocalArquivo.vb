@@ -912,6 +912,12 @@ Public MustInherit Class _CCorrenteLocalArquivo
 	
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Empresa_cla_J = Nothing
+				Me._Numero_cla_J = Nothing
+				Me._Conta_cla_J = Nothing
+				Me._NumLocArqBancario_cla_J = Nothing
+				Me._UsrCad_cla_J = Nothing
+				Me._DataCad_cla_J = Nothing
 			End Sub
 			
 			Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

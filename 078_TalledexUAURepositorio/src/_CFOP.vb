@@ -1219,10 +1219,16 @@ Public MustInherit Class _CFOP
 
         ''' <summary>
         ''' This removes every join condition from the shared JoinParameter. The _J fields on
-        ''' this instance still point to the removed conditions.
+        ''' this instance are set back to Nothing as well.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodFiscal_cfop_J = Nothing
+            Me._Natureza_cfop_J = Nothing
+            Me._Tipo_cfop_J = Nothing
+            Me._Dest_cfop_J = Nothing
+            Me._AtInat_cfop_J = Nothing
+            Me._Grupo_cfop_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2488,10 +2488,31 @@ Public MustInherit Class _CInsOrca
 
 		''' <summary>
 		''' Clears the conditions on the shared JoinParameter, so it also empties what the
-		''' tear-off properties found before. The cached _J fields here are not cleared.
+		''' tear-off properties found before. The cached _J fields here are also cleared.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_cio_J = Nothing
+			Me._Obra_cio_J = Nothing
+			Me._NumOrca_cio_J = Nothing
+			Me._Comp_cio_J = Nothing
+			Me._Ins_cio_J = Nothing
+			Me._Coef_cio_J = Nothing
+			Me._TIns_cio_J = Nothing
+			Me._Preco_cio_J = Nothing
+			Me._Moeda_cio_J = Nothing
+			Me._DtCot_cio_J = Nothing
+			Me._Tipo_cio_J = Nothing
+			Me._Encargo_cio_J = Nothing
+			Me._CategGrupo_cio_J = Nothing
+			Me._CoefProd_cio_J = Nothing
+			Me._CoefImProd_cio_J = Nothing
+			Me._DMT_cio_J = Nothing
+			Me._PrecoImProd_cio_J = Nothing
+			Me._CivilPes_cio_J = Nothing
+			Me._Anexos_cio_J = Nothing
+			Me._ProdEq_Cio_J = Nothing
+			Me._Num_cio_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

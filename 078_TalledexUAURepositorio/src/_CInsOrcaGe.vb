@@ -1378,6 +1378,28 @@ Partial Public MustInherit Class _CInsOrcaGe
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_cio_J = Nothing
+			_Obra_cio_J = Nothing
+			_NumOrca_cio_J = Nothing
+			_Comp_cio_J = Nothing
+			_Ins_cio_J = Nothing
+			_Coef_cio_J = Nothing
+			_TIns_cio_J = Nothing
+			_Preco_cio_J = Nothing
+			_Moeda_cio_J = Nothing
+			_DtCot_cio_J = Nothing
+			_Tipo_cio_J = Nothing
+			_Encargo_cio_J = Nothing
+			_CategGrupo_cio_J = Nothing
+			_CoefProd_cio_J = Nothing
+			_CoefImprod_cio_J = Nothing
+			_DMT_cio_J = Nothing
+			_PrecoImprod_cio_J = Nothing
+			_CivilPes_cio_J = Nothing
+			_Anexos_cio_J = Nothing
+			_ProdEq_cio_J = Nothing
+			_NumGe_cio_J = Nothing
+			_Num_cio_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

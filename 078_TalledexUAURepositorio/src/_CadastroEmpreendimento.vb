@@ -1429,6 +1429,23 @@ Public MustInherit Class _CadastroEmpreendimento
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Empree_J = Nothing
+            _NomePre_Empree_J = Nothing
+            _Descricao_Empree_J = Nothing
+            _Obs_Empree_J = Nothing
+            _Status_Empree_J = Nothing
+            _DtEmpreendimento_Empree_J = Nothing
+            _Resp_Empree_J = Nothing
+            _DtAnalise_Empree_J = Nothing
+            _Tipo_Empree_J = Nothing
+            _UsrCad_Empree_J = Nothing
+            _DtCad_Empree_J = Nothing
+            _UsrAlt_Empree_J = Nothing
+            _DtAlt_Empree_J = Nothing
+            _Emp_Empree_J = Nothing
+            _Anexos_Empree_J = Nothing
+            _UsrAprov_Empree_J = Nothing
+            _CodTerr_Empree_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition

@@ -849,6 +849,13 @@ Public MustInherit Class _CadastroMedico
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._CRM_cMed_J = Nothing
+            Me._UF_cMed_J = Nothing
+            Me._Nacao_cMed_J = Nothing
+            Me._Nome_cMed_J = Nothing
+            Me._DataAlt_cMed_J = Nothing
+            Me._UsrAlt_cMed_J = Nothing
+            Me._OrgClasse_cMed_J = Nothing
 
         End Sub
 

@@ -1197,6 +1197,13 @@ Public MustInherit Class _CadastroUF
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Desc_uf_J = Nothing
+            _CodIBGE_uf_J = Nothing
+            _Nome_uf_J = Nothing
+            _CodNacao_uf_J = Nothing
+            _UsrCad_uf_J = Nothing
+            _DataCad_uf_J = Nothing
+            _AtInat_uf_J = Nothing
         End Sub
 
         ''' <summary>

@@ -3213,11 +3213,38 @@ Public MustInherit Class _CaixaObra
 		End Sub
 
 		''' <summary>
-		''' Only the JoinParameter's conditions are cleared. The _X_J fields of this wrapper still
-		''' hold the earlier condition objects.
+		''' Clears the JoinParameter's conditions and sets the _X_J fields of this wrapper back to
+		''' Nothing.
 		''' </summary>
 		Protected sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_Cx_J = Nothing
+			_CodPes_Cx_J = Nothing
+			_Empresa_Cx_J = Nothing
+			_CodObr_Cx_J = Nothing
+			_NumProc_Cx_J = Nothing
+			_CodIns_Cx_J = Nothing
+			_Qtde_Cx_J = Nothing
+			_Preco_Cx_J = Nothing
+			_DataPgto_Cx_J = Nothing
+			_Tipo_Cx_J = Nothing
+			_CatMovFin_Cx_J = Nothing
+			_CatIns_Cx_J = Nothing
+			_Banco_Cx_J = Nothing
+			_Conta_Cx_J = Nothing
+			_EntSai_Cx_J = Nothing
+			_NumEntSai_Cx_J = Nothing
+			_Obs_Cx_J = Nothing
+			_UsrCad_Cx_J = Nothing
+			_DataCad_Cx_J = Nothing
+			_UsrAlt_Cx_J = Nothing
+			_DataAlt_Cx_J = Nothing
+			_Anexos_Cx_J = Nothing
+			_Cap_Cx_J = Nothing
+			_ObraFisc_Cx_J = Nothing
+			_NumNfe_Cx_J = Nothing
+			_HistLanc_cx_J = Nothing
+			_SolReembolso_Cx_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter,  Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

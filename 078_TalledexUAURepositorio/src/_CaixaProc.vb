@@ -918,6 +918,11 @@ Public MustInherit Class _CaixaProc
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumProc_CxProc_J = Nothing
+			_NumCx_CxProc_J = Nothing
+			_NumCxAdiant_CxProc_J = Nothing
+			_Origem_CxProc_J = Nothing
+			_ValorProc_CxProc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, 

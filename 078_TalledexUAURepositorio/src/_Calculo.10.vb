@@ -301,6 +301,57 @@ Partial Public MustInherit Class _Calculo
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_Cal_J = Nothing
+            Me._DataFolha_Cal_J = Nothing
+            Me._NumFunc_Cal_J = Nothing
+            Me._QtdeHora_Cal_J = Nothing
+            Me._ValProvento_Cal_J = Nothing
+            Me._ValDesconto_Cal_J = Nothing
+            Me._ValLiquido_Cal_J = Nothing
+            Me._ValFgts_Cal_J = Nothing
+            Me._ValTribFgts_Cal_J = Nothing
+            Me._ValTribInss_Cal_J = Nothing
+            Me._ValTribIrrf_Cal_J = Nothing
+            Me._ValTribIrrfF_Cal_J = Nothing
+            Me._ValTribInssF_Cal_J = Nothing
+            Me._ValTribInssD_Cal_J = Nothing
+            Me._ValTribIrrfD_Cal_J = Nothing
+            Me._ValTribFgtsD_Cal_J = Nothing
+            Me._CodSitF_Cal_J = Nothing
+            Me._NumCotaSalFam_Cal_J = Nothing
+            Me._NumFalta_Cal_J = Nothing
+            Me._PorcAliqIrrf_Cal_J = Nothing
+            Me._ValDepIrrf_Cal_J = Nothing
+            Me._ValDespMedIrrf_Cal_J = Nothing
+            Me._QtdeHExtra_Cal_J = Nothing
+            Me._ValRemuneracao_Cal_J = Nothing
+            Me._UsrCad_Cal_J = Nothing
+            Me._DataCad_Cal_J = Nothing
+            Me._Empresa_Cal_J = Nothing
+            Me._Obra_Cal_J = Nothing
+            Me._ValBruto_Cal_J = Nothing
+            Me._CEIObra_Cal_J = Nothing
+            Me._QtdeRemuneracao_Cal_J = Nothing
+            Me._PorcAliqInss_Cal_J = Nothing
+            Me._NumProc_Cal_J = Nothing
+            Me._LancManual_Cal_J = Nothing
+            Me._EmpresaProc_Cal_J = Nothing
+            Me._ObraProc_Cal_J = Nothing
+            Me._DataPgto_Cal_J = Nothing
+            Me._ValProvRemuneracao_Cal_J = Nothing
+            Me._ValDescRemuneracao_Cal_J = Nothing
+            Me._ValFgtsD_Cal_J = Nothing
+            Me._CAP_Cal_J = Nothing
+            Me._DataPrevistaPgto_Cal_J = Nothing
+            Me._ValSalBase_Cal_J = Nothing
+            Me._CodCargo_Cal_J = Nothing
+            Me._CodDep_Cal_J = Nothing
+            Me._Reintegrado_Cal_J = Nothing
+            Me._BaseBrutaIRRF_Cal_J = Nothing
+            Me._VlrDedIRRFPensao_Cal_J = Nothing
+            Me._IndicaCalculoIRRF_Cal_J = Nothing
+            Me._BaseBrutaIRRFDifFerias_Cal_J = Nothing
+            Me._VlrDedIRRFPensaoDifFerias_Cal_J = Nothing
         End Sub
 
         ''' <summary>

@@ -48,13 +48,63 @@ Partial Public MustInherit Class _CalculoMes
         End Sub
 
         ''' <summary>
-        ''' This empties the condition collection only. Column properties of this class that
-        ''' were read before the clear keep their cached condition objects. They return those
-        ''' objects again without adding them back to the collection.
+        ''' This empties the condition collection and sets the cached fields of this class
+        ''' back to Nothing, so the next read of a column property adds a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_CalM_J = Nothing
+            Me._DataFolha_CalM_J = Nothing
+            Me._NumFunc_CalM_J = Nothing
+            Me._QtdeHora_CalM_J = Nothing
+            Me._ValorProvento_CalM_J = Nothing
+            Me._ValorDesconto_CalM_J = Nothing
+            Me._ValorLiquido_CalM_J = Nothing
+            Me._ValorFgts_CalM_J = Nothing
+            Me._ValorTribFgts_CalM_J = Nothing
+            Me._ValorTribInss_CalM_J = Nothing
+            Me._ValorTribIrrf_CalM_J = Nothing
+            Me._ValorTribIrrfF_CalM_J = Nothing
+            Me._ValorTribInssF_CalM_J = Nothing
+            Me._ValorTribInssD_CalM_J = Nothing
+            Me._ValorTribIrrfD_CalM_J = Nothing
+            Me._ValorTribFgtsD_CalM_J = Nothing
+            Me._CodSitF_CalM_J = Nothing
+            Me._NumCotaSalFam_CalM_J = Nothing
+            Me._NumFalta_CalM_J = Nothing
+            Me._PorcAliqIrrf_CalM_J = Nothing
+            Me._ValorDepIrrf_CalM_J = Nothing
+            Me._ValorDespMedIrrf_CalM_J = Nothing
+            Me._QtdeHExtra_CalM_J = Nothing
+            Me._ValorRemuneracao_CalM_J = Nothing
+            Me._UsrCad_CalM_J = Nothing
+            Me._DataCad_CalM_J = Nothing
+            Me._Empresa_CalM_J = Nothing
+            Me._Obra_CalM_J = Nothing
+            Me._ValorBruto_CalM_J = Nothing
+            Me._CEIObra_CalM_J = Nothing
+            Me._QtdeRemuneracao_CalM_J = Nothing
+            Me._PorcAliqInss_CalM_J = Nothing
+            Me._NumProc_CalM_J = Nothing
+            Me._LancManual_CalM_J = Nothing
+            Me._EmpresaProc_CalM_J = Nothing
+            Me._ObraProc_CalM_J = Nothing
+            Me._DataPgto_CalM_J = Nothing
+            Me._ValorProvRemuneracao_CalM_J = Nothing
+            Me._ValorDescRemuneracao_CalM_J = Nothing
+            Me._ValorFgtsD_CalM_J = Nothing
+            Me._CAP_CalM_J = Nothing
+            Me._DataPrevistaPgto_CalM_J = Nothing
+            Me._ValSalBase_CalM_J = Nothing
+            Me._CodCargo_CalM_J = Nothing
+            Me._CodDep_CalM_J = Nothing
+            Me._Reintegrado_CalM_J = Nothing
+            Me._BaseBrutaIRRF_CalM_J = Nothing
+            Me._VlrDedIRRFPensao_CalM_J = Nothing
+            Me._IndicaCalculoIRRF_CalM_J = Nothing
+            Me._BaseBrutaIRRFDifFerias_CalM_J = Nothing
+            Me._VlrDedIRRFPensaoDifFerias_CalM_J = Nothing
 
         End Sub
 
@@ -473,7 +523,7 @@ Partial Public MustInherit Class _CalculoMes
         ''' <summary>
         ''' Each property of this class caches its condition in its own field after the first
         ''' read. From then on it returns that same object without looking in the collection,
-        ''' even if ClearJoinConditions has emptied the collection in between.
+        ''' until ClearJoinConditions sets the field back to Nothing.
         ''' </summary>
         Public ReadOnly Property NumCapRH_CalM() As Talledex.UAU.DAL.JoinCondition
             Get

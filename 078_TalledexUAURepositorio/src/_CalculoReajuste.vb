@@ -879,6 +879,12 @@ Public MustInherit Class _CalculoReajuste
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_CalReaj_J = Nothing
+            _DataFolha_CalReaj_J = Nothing
+            _ValLiquido_CalReaj_J = Nothing
+            _UsrCad_CalReaj_J = Nothing
+            _DataCad_CalReaj_J = Nothing
+            _NumMovF_CalReaj_J = Nothing
 
         End Sub
 

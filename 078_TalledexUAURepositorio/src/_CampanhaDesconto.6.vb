@@ -607,6 +607,37 @@ Partial Public MustInherit Class _CampanhaDesconto
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_cd_J = Nothing
+			_Descr_cd_J = Nothing
+			_ConfiguracaoPorEmpresa_dc_J = Nothing
+			_DataInicio_cd_J = Nothing
+			_DataTermino_cd_J = Nothing
+			_DataCad_cd_J = Nothing
+			_UsrCad_cd_J = Nothing
+			_AtInat_cd_J = Nothing
+			_TipoDesconto_cd_J = Nothing
+			_QtdeParcelasSemAtraso_cd_J = Nothing
+			_Anexos_cd_J = Nothing
+			_DataInicioVenda_cd_J = Nothing
+			_DataTerminoVenda_cd_J = Nothing
+			_QtdeParcelasRec_cd_J = Nothing
+			_ValMinimoRecebimento_cd_J = Nothing
+			_InadimplenciaInicial_cd_J = Nothing
+			_InadimplenciaFinal_cd_J = Nothing
+			_TipoFaixa_cd_J = Nothing
+			_PontuaSemAntecipacao_cd_J = Nothing
+			_PontuaAtrasadas_cd_J = Nothing
+			_PorcentagemDesconto_cd_J = Nothing
+			_DescontarQualParcela_cd_J = Nothing
+			_VencimentoParcelaInicio_cd_J = Nothing
+			_VencimentoParcelaFim_cd_J = Nothing
+			_DiasDeAdimplenciaInicio_cd_J = Nothing
+			_DiasDeAdimplenciaFim_cd_J = Nothing
+			_AdimplenciaSoEmParcDaCampanha_cd_J = Nothing
+			_QtdParcInadimplenteInicio_cd_J = Nothing
+			_QtdParcInadimplenteFim_cd_J = Nothing
+			_InadimplenciaSoEmParcDaCampanha_cd_J = Nothing
+			_PendAprov_cd_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -40,6 +40,15 @@ Partial Public MustInherit Class _CampanhaDescontoAliquotas
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cda_J = Nothing
+            _NumCd_cda_J = Nothing
+            _Tipo_cda_J = Nothing
+            _TipoObra_cda_J = Nothing
+            _ParcelaInicial_cda_J = Nothing
+            _ParcelaFinal_cda_J = Nothing
+            _PorcDesconto_cda_J = Nothing
+            _TipoDesconto_cda_J = Nothing
+            _AteHabiteSe_cda_J = Nothing
         End Sub
 
         ''' <summary>

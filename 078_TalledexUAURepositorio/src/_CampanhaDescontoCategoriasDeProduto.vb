@@ -847,6 +847,11 @@ Public MustInherit Class _CampanhaDescontoCategoriasDeProduto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_cdc_J = Nothing
+			Me._NumCd_cdc_J = Nothing
+			Me._CodigoCdp_cdc_J = Nothing
+			Me._DataCad_cdc_J = Nothing
+			Me._UsrCad_cdc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _CampanhaDescontoCategoriasDeProduto.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -763,6 +763,10 @@ Public MustInherit Class _CampanhaDescontoEmpresas
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCd_cde_J = Nothing
+			Me._Empresa_cde_J = Nothing
+			Me._DataCad_cde_J = Nothing
+			Me._UsrCad_cde_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -838,6 +838,10 @@ Private fields As New MyFields()
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_cdf_J = Nothing
+			_NumCd_cdf_J = Nothing
+			_Descricao_cdf_J = Nothing
+			_UtilizaUsuario_cdf_J = Nothing
 		End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1056,6 +1056,13 @@ Public MustInherit Class _CampanhaDescontoFaixasMesesAntec
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_cdfm_J = Nothing
+            Me._NumCd_cdfm_J = Nothing
+            Me._NumCdf_cdfm_J = Nothing
+            Me._TipoDesconto_cdfm_J = Nothing
+            Me._MesInicio_cdfm_J = Nothing
+            Me._MesFinal_cdfm_J = Nothing
+            Me._Valor_cdfm_J = Nothing
         End Sub
 
 

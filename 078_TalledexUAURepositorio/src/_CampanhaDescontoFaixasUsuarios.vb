@@ -517,6 +517,9 @@ Public MustInherit Class _CampanhaDescontoFaixasUsuarios
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCd_cdfu_J = Nothing
+            _NumCdf_cdfu_J = Nothing
+            _Usuario_cdfu_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

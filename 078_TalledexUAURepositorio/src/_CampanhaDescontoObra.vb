@@ -785,6 +785,11 @@ Public MustInherit Class _CampanhaDescontoObra
 
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._NumCd_cdo_J = Nothing
+				Me._Empresa_cdo_J = Nothing
+				Me._Obra_cdo_J = Nothing
+				Me._DataCad_cdo_J = Nothing
+				Me._UsrCad_cdo_J = Nothing
 			End Sub
 
 			''' <summary>

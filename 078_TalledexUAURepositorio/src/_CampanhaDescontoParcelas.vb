@@ -906,6 +906,11 @@ End Class
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Num_cdp_J = Nothing
+		Me._NumCd_cdp_J = Nothing
+		Me._TipoPar_cdp_J = Nothing
+		Me._DataCad_cdp_J = Nothing
+		Me._UsrCad_cdp_J = Nothing
 	End Sub
 
 	''' <summary>

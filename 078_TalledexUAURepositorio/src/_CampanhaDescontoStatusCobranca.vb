@@ -440,6 +440,11 @@ Public MustInherit Class _CampanhaDescontoStatusCobranca
 
    		Protected Sub ClearJoinConditions()
        		_joinparameter.JoinConditions.Clear()
+       		_Num_cds_J = Nothing
+       		_NumCd_cds_J = Nothing
+       		_CodigoStc_cds_J = Nothing
+       		_DataCad_cds_J = Nothing
+       		_UsrCad_cds_J = Nothing
    		End Sub
     	
 		''' <summary>

@@ -1099,6 +1099,13 @@ Public MustInherit Class _CampoObrigatorio
 
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Processo_CampoObrig_J = Nothing
+				Me._Tabela_CampoObrig_J = Nothing
+				Me._Campo_CampoObrig_J = Nothing
+				Me._DescricaoCampo_CampoObrig_J = Nothing
+				Me._UsrAlt_CampoObrig_J = Nothing
+				Me._Fixo_CampoObrig_J = Nothing
+				Me._DataAlt_CampoObrig_J = Nothing
 			End Sub
 			
 			''' <summary>

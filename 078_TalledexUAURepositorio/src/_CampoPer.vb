@@ -1025,6 +1025,13 @@ Public MustInherit Class _CampoPer
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cper_J = Nothing
+            Me._NumProd_cper_J = Nothing
+            Me._Campo_cper_J = Nothing
+            Me._Desc_cper_J = Nothing
+            Me._Tamanho_cper_J = Nothing
+            Me._Ordem_cper_J = Nothing
+            Me._Tipo_cper_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter,

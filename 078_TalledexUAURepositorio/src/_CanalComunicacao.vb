@@ -770,6 +770,11 @@ Public MustInherit Class _CanalComunicacao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_Ccm_J = Nothing
+            Me._Descr_Ccm_J = Nothing
+            Me._UsrCad_Ccm_J = Nothing
+            Me._DataCad_Ccm_J = Nothing
+            Me._AtInat_Ccm_J = Nothing
         End Sub
 		
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

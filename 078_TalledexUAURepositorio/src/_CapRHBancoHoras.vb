@@ -1506,6 +1506,18 @@ MustInherit Public Class _CapRHBancoHoras
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumSeq_CapRhBH_J = Nothing
+			Me._NumCapRh_CapRhBH_J = Nothing
+			Me._DataFolha_CapRhBH_J = Nothing
+			Me._NumBhs_CapRhBH_J = Nothing
+			Me._TipoLanc_CapRhBH_J = Nothing
+			Me._Quantidade_CapRhBH_J = Nothing
+			Me._StatusBanco_CapRhBH_J = Nothing
+			Me._Anexos_CapRhBH_J = Nothing
+			Me._UsrAlt_CapRhBH_J = Nothing
+			Me._DataAlt_CapRhBH_J = Nothing
+			Me._HorasLanc_CapRhBH_J = Nothing
+			Me._MinutosLanc_CapRhBH_J = Nothing
 		End Sub
 
 		Public Overloads Function AddJoinCondition( _

@@ -365,6 +365,32 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
 		''' </summary>
 		protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_CapRhCT_J = Nothing
+			_TpAdmissao_CapRhCT_J = Nothing
+			_IndAdmissao_CapRhCT_J = Nothing
+			_NatAtividade_CapRhCT_J = Nothing
+			_DtTerminoContrato_CapRhCT_J = Nothing
+			_TrabTemporario_CapRhCT_J = Nothing
+			_MotivoContratacao_CapRhCT_J = Nothing
+			_CpfSubstituido_CapRhCT_J = Nothing
+			_UsrAlt_CapRhCT_J = Nothing
+			_DataAlt_CapRhCT_J = Nothing
+			_TipoRegPrev_CapRhCT_J = Nothing
+			_TipoRegTrab_CapRhCT_J = Nothing
+			_CotaDeficiencia_CapRhCT_J = Nothing
+			_JustificativaContratacao_CapRhCT_J = Nothing
+			_DescSalarioVariavel_CapRhCT_J = Nothing
+			_EmpEduc_CapRhCT_J = Nothing
+			_NumEntEduc_CapRhCT_J = Nothing
+			_MtvDesligTSV_CapRhCT_J = Nothing
+			_ClauAsseg_CapRhCT_J = Nothing
+			_TmpParc_CapRhCT_J = Nothing
+			_JustificativaProrrogacao_CapRhCT_J = Nothing
+			_ObjetoDeterminante_CapRhCT_J = Nothing
+			_NrProcTrab_CapRhCT_J = Nothing
+			_MatriculaTSVE_CapRhCT_J = Nothing
+			_CodPesEntQualificadora_CapRhCT_J = Nothing
+			_CodPesEstAtivPratica_CapRhCT_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1414,6 +1414,15 @@ Public MustInherit Class _CapRHEstagiario
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_CapRhEst_J = Nothing
+			_NatEstagio_CapRhEst_J = Nothing
+			_NivEstagio_CapRhEst_J = Nothing
+			_AreaAtuacao_CapRhEst_J = Nothing
+			_NrApol_CapRhEst_J = Nothing
+			_DtPrevTerm_CapRhEst_J = Nothing
+			_InstEnsino_CapRhEst_J = Nothing
+			_DataAlt_CapRhEst_J = Nothing
+			_UsrAlt_CapRhEst_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

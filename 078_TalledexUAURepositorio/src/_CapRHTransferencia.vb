@@ -2078,6 +2078,23 @@ Public MustInherit Class _CapRHTransferencia
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_CapRhTra_J = Nothing
+            Me._NumSeq_CapRhTra_J = Nothing
+            Me._EmpOrigem_CapRhTra_J = Nothing
+            Me._ObraOrigem_CapRhTra_J = Nothing
+            Me._EmpDestino_CapRhTra_J = Nothing
+            Me._ObraDestino_CapRhTra_J = Nothing
+            Me._DataInicio_CapRhTra_J = Nothing
+            Me._TipoAdmOrigem_CapRhTra_J = Nothing
+            Me._TipoAdmDestino_CapRhTra_J = Nothing
+            Me._DataTermino_CapRhTra_J = Nothing
+            Me._Observacao_CapRhTra_J = Nothing
+            Me._UsrAlt_CapRhTra_J = Nothing
+            Me._DataAlt_CapRhTra_J = Nothing
+            Me._MatriculaOrigem_CapRhTra_J = Nothing
+            Me._ESocial_CapRhTra_J = Nothing
+            Me._MotivoDeslig_CapRhTra_J = Nothing
+            Me._TipoTrans_CapRhTra_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2068,6 +2068,28 @@ Public MustInherit Class _CapRhAcordoContratoTrabalho
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Anexo_CapRhACT_J = Nothing
+            Me._Num_CapRhACT_J = Nothing
+            Me._Status_CapRhACT_J = Nothing
+            Me._Empresa_CapRhACT_J = Nothing
+            Me._Obra_CapRhACT_J = Nothing
+            Me._NumCapRh_CapRhACT_J = Nothing
+            Me._TipoAdesao_CapRhACT_J = Nothing
+            Me._Modalidade_CapRhACT_J = Nothing
+            Me._DataComunicado_CapRhACT_J = Nothing
+            Me._DataInicioAcordo_CapRhACT_J = Nothing
+            Me._DataFinalAcordo_CapRhACT_J = Nothing
+            Me._PorcAjudaCompensatoria_CapRhACT_J = Nothing
+            Me._PorcReducaoCargaHoraria_CapRhACT_J = Nothing
+            Me._DataInterrupcao_CapRhACT_J = Nothing
+            Me._DataCancelamento_CapRhACT_J = Nothing
+            Me._DataGeracaoBEM_CapRhACT_J = Nothing
+            Me._NomeArquivo_CapRhACT_J = Nothing
+            Me._AjudaCompensatoria_CapRhACT_J = Nothing
+            Me._DataCad_CapRhACT_J = Nothing
+            Me._UsrCad_CapRhACT_J = Nothing
+            Me._NumMotLF_CapRhACT_J = Nothing
+            Me._NumLF_CapRhACT_J = Nothing
 
         End Sub
 

@@ -1215,6 +1215,15 @@ Public MustInherit Class _CapRhAlocacao
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Anexo_CapRhAloc_J = Nothing
+			Me._Num_CapRhAloc_J = Nothing
+			Me._Empresa_CapRhAloc_J = Nothing
+			Me._Obra_CapRhAloc_J = Nothing
+			Me._NumCapRh_CapRhAloc_J = Nothing
+			Me._Qtde_CapRhAloc_J = Nothing
+			Me._DataCad_CapRhAloc_J = Nothing
+			Me._UsrCad_CapRhAloc_J = Nothing
+			Me._DataFolha_CapRhAloc_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -1274,6 +1274,14 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Anexo_CapRhAlocC_J = Nothing
+            Me._Num_CapRhAlocC_J = Nothing
+            Me._Empresa_CapRhAlocC_J = Nothing
+            Me._AlocacaoDiasTrabDesc_CapRhAlocC_J = Nothing
+            Me._DataInicio_CapRhAlocC_J = Nothing
+            Me._DataTermino_CapRhAlocC_J = Nothing
+            Me._DataCad_CapRhAlocC_J = Nothing
+            Me._UsrCad_CapRhAlocC_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.None) As JoinCondition

@@ -844,6 +844,12 @@ Public MustInherit Class _CapRhEmpresa
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCapRh_CapEmp_J = Nothing
+			Me._Empresa_CapEmp_J = Nothing
+			Me._DataFolha_CapEmp_J = Nothing
+			Me._Obra_CapEmp_J = Nothing
+			Me._ContabilizaPagadora_CapEmp_J = Nothing
+			Me._IndicaCalculoIRRF_CapEmp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

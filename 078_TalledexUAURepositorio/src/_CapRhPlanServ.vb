@@ -1229,6 +1229,20 @@ Partial Public MustInherit Class _CapRhPlanServ
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_RhServ_J = Nothing
+            _MesFolha_RhServ_J = Nothing
+            _Empresa_RhServ_J = Nothing
+            _Obra_RhServ_J = Nothing
+            _Item_RhServ_J = Nothing
+            _NumCapRH_RhServ_J = Nothing
+            _MesPl_RhServ_J = Nothing
+            _Serv_RhServ_J = Nothing
+            _Prod_RhServ_J = Nothing
+            _Contrato_RhServ_J = Nothing
+            _Qtde_RhServ_J = Nothing
+            _DataAlt_RhServ_J = Nothing
+            _UsrAlt_RhServ_J = Nothing
+            _NumMovF_RhServ_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1438,6 +1438,16 @@ Public MustInherit Class _CapRhPlanServEst
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumRhServ_RhServEst_J = Nothing
+            _Empresa_RhServEst_J = Nothing
+            _Obra_RhServEst_J = Nothing
+            _Item_RhServEst_J = Nothing
+            _MesPl_RhServEst_J = Nothing
+            _Serv_RhServEst_J = Nothing
+            _Prod_RhServEst_J = Nothing
+            _Contrato_RhServEst_J = Nothing
+            _Sequencia_RhServEst_J = Nothing
+            _Qtde_RhServEst_J = Nothing
         End Sub
 
 

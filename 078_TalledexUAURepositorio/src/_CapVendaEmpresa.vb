@@ -968,6 +968,10 @@ Public MustInherit Class _CapVendaEmpresa
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_cve_J = Nothing
+			Me._NumCcve_cve_J = Nothing
+			Me._Configuracao_cve_J = Nothing
+			Me._CAP_cve_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -671,6 +671,8 @@ Public MustInherit Class _CapacitacaoEnvolvida
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumTipCapaci_CapaciEnv_J = Nothing
+            Me._CodCargo_CapaciEnv_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -350,12 +350,112 @@ Partial Public MustInherit Class _CapacitacaoRH
 		End Sub
 
 		''' <summary>
-		''' This clears only the collection in the JoinParameter. The cached fields below are not
-		''' reset, so after this call the condition properties keep returning the objects they
-		''' cached earlier.
+		''' This clears the collection in the JoinParameter. The cached fields below are also
+		''' reset, so after this call the condition properties register new conditions on their
+		''' next read.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_CapRH_J = Nothing
+			Me._CodPes_CapRH_J = Nothing
+			Me._DtAdimissao_CapRH_J = Nothing
+			Me._DtDemissao_CapRH_J = Nothing
+			Me._MotivoDemi_CapRH_J = Nothing
+			Me._Curr_CapRH_J = Nothing
+			Me._Anexos_CapRH_J = Nothing
+			Me._PorcAdiant_CapRH_J = Nothing
+			Me._Adiant_CapRH_J = Nothing
+			Me._Empresa_CapRH_J = Nothing
+			Me._Obra_CapRH_J = Nothing
+			Me._CodSitR_CapRH_J = Nothing
+			Me._CodCTrab_CapRH_J = Nothing
+			Me._CodSitF_CapRH_J = Nothing
+			Me._CodPesSind_CapRh_J = Nothing
+			Me._CodRes_CapRh_J = Nothing
+			Me._CodVinc_CapRh_J = Nothing
+			Me._CodMov_CapRh_J = Nothing
+			Me._CodCargo_CapRh_J = Nothing
+			Me._NumFunc_CapRh_J = Nothing
+			Me._MatFunc_CapRh_J = Nothing
+			Me._PisPasep_CapRh_J = Nothing
+			Me._SerieCT_CapRh_J = Nothing
+			Me._NacaoCT_CapRh_J = Nothing
+			Me._UfCt_CapRh_J = Nothing
+			Me._ContSindical_CapRh_J = Nothing
+			Me._ContSindicalMes_CapRh_J = Nothing
+			Me._ContInss_CapRh_J = Nothing
+			Me._OptFGTS_CapRh_J = Nothing
+			Me._DataOpcFgts_CapRh_J = Nothing
+			Me._DataRetFgts_CapRh_J = Nothing
+			Me._TipoSal_CapRh_J = Nothing
+			Me._HoraTrab_CapRh_J = Nothing
+			Me._DataRescisao_CapRh_J = Nothing
+			Me._AdicAdiant_CapRh_J = Nothing
+			Me._FeriasVenc_CapRh_J = Nothing
+			Me._DepIrrf_CapRh_J = Nothing
+			Me._DepSalFam_CapRh_J = Nothing
+			Me._HoraTrabSem_CapRh_J = Nothing
+			Me._BaseInss_Caprh_J = Nothing
+			Me._RecInss_CapRh_J = Nothing
+			Me._BaseIrrf_CapRh_J = Nothing
+			Me._RecIrrf_CapRh_J = Nothing
+			Me._VerbaFixa_CapRh_J = Nothing
+			Me._Dependente_CapRh_J = Nothing
+			Me._ArredAnt_CapRh_J = Nothing
+			Me._NumCartao_CapRh_J = Nothing
+			Me._PorcAlim_CapRh_J = Nothing
+			Me._CartaoPonto_CapRh_J = Nothing
+			Me._ValFgtsAc_CapRh_J = Nothing
+			Me._TxConvencao_CapRh_J = Nothing
+			Me._ValDecTercAc_CapRh_J = Nothing
+			Me._ValSaldoDev_CapRh_J = Nothing
+			Me._QtdeFerias_CapRh_J = Nothing
+			Me._NumCracha_CapRh_J = Nothing
+			Me._DataFerias_CapRh_J = Nothing
+			Me._ValeRef_CapRh_J = Nothing
+			Me._DataRetLic_CapRh_J = Nothing
+			Me._SegVida_CapRh_J = Nothing
+			Me._ValeTransp_CapRh_J = Nothing
+			Me._LivroReg_CapRh_J = Nothing
+			Me._FolhaReg_CapRh_J = Nothing
+			Me._CartTrab_CapRh_J = Nothing
+			Me._DataAfastCorr_CapRh_J = Nothing
+			Me._DvSerieCt_CapRh_J = Nothing
+			Me._NomeAbrev_CapRh_J = Nothing
+			Me._MatInss_CapRh_J = Nothing
+			Me._Substituicao_CapRh_J = Nothing
+			Me._NumHor_CapRH_J = Nothing
+			Me._Foto_CapRH_J = Nothing
+			Me._AtInat_CapRH_J = Nothing
+			Me._Funcionario_CapRH_J = Nothing
+			Me._DiasContratoExp_CapRH_J = Nothing
+			Me._DiasContratoExpProrr_CapRH_J = Nothing
+			Me._Estagiario_CapRH_J = Nothing
+			Me._ContConfederativa_CapRh_J = Nothing
+			Me._ContAssociativa_CapRh_J = Nothing
+			Me._PorcAlimFGTSRes_CapRh_J = Nothing
+			Me._TipoContrato_CapRh_J = Nothing
+			Me._CodDep_CapRh_J = Nothing
+			Me._CodMovRes_CapRH_J = Nothing
+			Me._DataAlt_CapRh_J = Nothing
+			Me._UsrAlt_CapRh_J = Nothing
+			Me._EmpresaProc_CapRh_J = Nothing
+			Me._ObraProc_CapRh_J = Nothing
+			Me._TipoEmissao_CapRH_J = Nothing
+			Me._DataEmissaoCT_CapRH_J = Nothing
+			Me._OcorrenciaSefip_CapRH_J = Nothing
+			Me._MotivoEstabilidade_CapRh_J = Nothing
+			Me._DataTermEstab_CapRh_J = Nothing
+			Me._NumEndBeneficio_CapRh_J = Nothing
+			Me._MatriculaBeneficio_CapRh_J = Nothing
+			Me._RegimeJornada_CapRh_J = Nothing
+			Me._NumHorTr_CapRh_J = Nothing
+			Me._FeriasColetivas_CapRh_J = Nothing
+			Me._EmpAdmissao_CapRH_J = Nothing
+			Me._ObraAdmissao_CapRH_J = Nothing
+			Me._BancoHora_CapRh_J = Nothing
+			Me._ContabilizaPagadora_CapRh_J = Nothing
+			Me._IndicaCalculoIRRF_CapRh_J = Nothing
 		End Sub
 
 		''' <summary>

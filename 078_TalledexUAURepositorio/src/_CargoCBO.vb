@@ -701,6 +701,9 @@ Public MustInherit Class _CargoCBO
 
 		Protected sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._Codigo_Cbo_J = Nothing
+			Me._Descricao_Cbo_J = Nothing
+			Me._Anexos_Cbo_J = Nothing
 		End Sub
 	
 		''' <summary>

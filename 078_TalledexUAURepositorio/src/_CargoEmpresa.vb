@@ -1458,6 +1458,16 @@ Public MustInherit Class _CargoEmpresa
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.CLear()
+			_CodCargo_CarEmp_J = Nothing
+			_CodEmp_CarEmp_J = Nothing
+			_DataInicio_CarEmp_J = Nothing
+			_DataTermino_CarEmp_J = Nothing
+			_AtInat_CarEmp_J = Nothing
+			_Anexos_CarEmp_J = Nothing
+			_UsrAlt_CarEmp_J = Nothing
+			_DataAlt_CarEmp_J = Nothing
+			_Descr_CarEmp_J = Nothing
+			_CodCbo_CarEmp_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, Byval ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) as Talledex.UAU.DAL.JoinCondition

@@ -829,6 +829,16 @@ Public MustInherit Class _Cargos
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cod_cad_J = Nothing
+			Me._Descr_cad_J = Nothing
+			Me._Anexos_cad_J = Nothing
+			Me._Atributos_cad_J = Nothing
+			Me._UsrCad_cad_J = Nothing
+			Me._DataCad_cad_J = Nothing
+			Me._UsrAlt_cad_J = Nothing
+			Me._DataAlt_cad_J = Nothing
+			Me._AtInat_Cad_J = Nothing
+			Me._CodCbo_Cad_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

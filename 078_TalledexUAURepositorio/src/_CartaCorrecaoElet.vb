@@ -1103,6 +1103,12 @@ Public MustInherit Class _CartaCorrecaoElet
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cce_J = Nothing
+            Me._NumNf_cce_J = Nothing
+            Me._NumSeqCorrecao_cce_J = Nothing
+            Me._CartaCorrecao_cce_J = Nothing
+            Me._DataCorrecao_cce_J = Nothing
+            Me._ArquivoXML_cce_J = Nothing
         End Sub
 
         ''' <summary>

@@ -290,6 +290,12 @@ Public Class JoinClause
  
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_NumCapRH_agAcid_J = Nothing
+		_NumCat_agAcid_J = Nothing
+		_CodAgente_agAcid_J = Nothing
+		_TipoAgente_agAcid_J = Nothing
+		_DataAlt_agAcid_J = Nothing
+		_UsrAlt_agAcid_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter as UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

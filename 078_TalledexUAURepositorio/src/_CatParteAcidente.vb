@@ -1130,6 +1130,13 @@ Public Class TearOffAggregateParameter
 
 		Protected Sub ClearJoinConditions()
 		    Me._joinparameter.JoinConditions.Clear()
+		    Me._NumCapRH_pAcid_J = Nothing
+		    Me._NumCat_pAcid_J = Nothing
+		    Me._CodParte_pAcid_J = Nothing
+		    Me._TipoParte_pAcid_J = Nothing
+		    Me._DataAlt_pAcid_J = Nothing
+		    Me._UsrAlt_pAcid_J = Nothing
+		    Me._Lateralidade_pAcid_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter,  Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

@@ -801,6 +801,10 @@ Public MustInherit Class _CatTrabalho
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_Ctrab_J = Nothing
+			_Descricao_Ctrab_J = Nothing
+			_UsrAlt_Ctrab_J = Nothing
+			_DataAlt_Ctrab_J = Nothing
 		End Sub 
 	
 		''' <summary>

@@ -806,6 +806,9 @@ End Function
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodCatComp_cvcomp_J = Nothing
+			_CodCatViab_cvcomp_J = Nothing
+			_Porc_cvcomp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -308,6 +308,9 @@ Public MustInherit Class _CatViabProd
 		''' <summary>Remove todas as condições de junção</summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodCatViab_cvp_J = Nothing
+			_CatProd_cvp_J = Nothing
+			_Porc_cvp_J = Nothing
 		End Sub
 
 		''' <summary>Permite adicionar uma condição de junção</summary>

@@ -679,6 +679,9 @@ Public MustInherit Class _CatViabTipo
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodCatViab_cvt_J = Nothing
+            Me._CatTipoMov_cvt_J = Nothing
+            Me._Porc_cvt_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 

@@ -543,6 +543,8 @@ Public MustInherit Class _CategComentAtendimentoUAUWEB
 
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_NumCfgAtdWeb_CatAtdWeb_J = Nothing
+				_CodComentario_CatAtdWeb_J = Nothing
 			End Sub
 
             Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -909,6 +909,10 @@ Public MustInherit Class _CategComentTipoAtendimento
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCger_ccta_J = Nothing
+            Me._TipoAtendimento_ccta_J = Nothing
+            Me._DataCad_ccta_J = Nothing
+            Me._UsrCad_ccta_J = Nothing
         End Sub
 
         ''' <summary>

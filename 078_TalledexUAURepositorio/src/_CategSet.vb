@@ -2269,6 +2269,22 @@ Public class TearOffWhereParameter
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_CatSet_J = Nothing
+            _CodCatViab_CatSet_J = Nothing
+            _NumSet_CatSet_J = Nothing
+            _NumContEmpree_CatSet_J = Nothing
+            _CodEmpree_Set_J = Nothing
+            _Emp_CatSet_J = Nothing
+            _CalcViab_CatSet_J = Nothing
+            _Porc_CatSet_J = Nothing
+            _Anexos_CatSet_J = Nothing
+            _UsrAlt_CatSet_J = Nothing
+            _DtAlt_CatSet_J = Nothing
+            _CalcPerm_CatSet_J = Nothing
+            _Custo_CatSet_J = Nothing
+            _Tipo_CatSet_J = Nothing
+            _DistrProporcional_CatSet_J = Nothing
+            _VGV_CatSet_J = Nothing
         End sub
 
         

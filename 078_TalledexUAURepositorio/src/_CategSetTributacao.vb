@@ -1396,6 +1396,17 @@ Public MustInherit Class _CategSetTributacao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodTipoTrib_catImp_J = Nothing
+			Me._TipoImposto_catImp_J = Nothing
+			Me._NumSet_catImp_J = Nothing
+			Me._NumContEmpreeSet_catImp_J = Nothing
+			Me._CodEmpreeSet_catImp_J = Nothing
+			Me._EmpSet_catImp_J = Nothing
+			Me._NumCatSet_catImp_J = Nothing
+			Me._AliqImposto_catImp_J = Nothing
+			Me._CodigoTv_catImp_J = Nothing
+			Me._UsrAlt_catImp_J = Nothing
+			Me._DataAlt_catImp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -907,6 +907,10 @@ Public Class Parameters
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Codigo_CatEqu_J = Nothing
+			Me._DescCategoria_CatEqu_J = Nothing
+			Me._DataAlt_CatEqu_J = Nothing
+			Me._UsrAlt_CatEqu_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -802,6 +802,11 @@ Public MustInherit Class _CategoriaSegmento
 
             Protected Sub ClearJoinConditions()
                 _joinparameter.JoinConditions.Clear()
+                _Num_seg_J = Nothing
+                _Desc_seg_J = Nothing
+                _AtInat_seg_J = Nothing
+                _DataCad_seg_J = Nothing
+                _UsrCad_seg_J = Nothing
             End Sub
 
             Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal ) As Talledex.UAU.DAL.JoinCondition

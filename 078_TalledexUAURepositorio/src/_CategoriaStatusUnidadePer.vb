@@ -871,6 +871,11 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_csup_J = Nothing
+            _Desc_csup_J = Nothing
+            _StatusVendidoUnid_csup_J = Nothing
+            _AtInat_csup_J = Nothing
+            _DataCad_csup_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1074,6 +1074,15 @@ Public Class ColumnNames
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_cger_J = Nothing
+            Me._Desc_cger_J = Nothing
+            Me._Anexos_Cger_J = Nothing
+            Me._CodCategPai_cger_J = Nothing
+            Me._UsrCad_cger_J = Nothing
+            Me._DataCad_cger_J = Nothing
+            Me._AtInat_cger_J = Nothing
+            Me._NumVcwf_CGer_J = Nothing
+            Me._GerarAvaliacao_cger_J = Nothing
         End Sub
 
         ''' <summary>

@@ -874,6 +874,10 @@ Public MustInherit Class _CategoriasDeComposicao
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_cger_J = Nothing
+			_Desc_cger_J = Nothing
+			_Anexos_Cger_J = Nothing
+			_AtInat_cger_J = Nothing
 		End Sub
 
 		''' <summary>

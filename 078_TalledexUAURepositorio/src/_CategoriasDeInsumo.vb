@@ -959,6 +959,10 @@ Public MustInherit Class _CategoriasDeInsumo
 	
 		Protected Sub ClearJoinConditions()
 			 _joinparameter.JoinConditions.Clear()
+			 _Codigo_cger_J = Nothing
+			 _Desc_cger_J = Nothing
+			 _Anexos_Cger_J = Nothing
+			 _AtInat_cger_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

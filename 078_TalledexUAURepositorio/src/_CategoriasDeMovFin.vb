@@ -634,6 +634,10 @@ Public MustInherit Class _CategoriasDeMovFin
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_cmf_J = Nothing
+            _Desc_cmf_J = Nothing
+            _AtInat_cmf_J = Nothing
+            _Anexos_cmf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

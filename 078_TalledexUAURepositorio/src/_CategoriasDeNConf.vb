@@ -759,11 +759,19 @@ Public MustInherit Class _CategoriasDeNConf
 		End Sub
 
 		''' <summary>
-		''' Clearing empties the join's condition list. Cached conditions held by this clause still
-		''' point at the removed objects.
+		''' Clearing empties the join's condition list. Cached conditions held by this clause are
+		''' also set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_cger_J = Nothing
+			_Desc_cger_J = Nothing
+			_Anexos_cger_J = Nothing
+			_CodCategPai_cger_J = Nothing
+			_UsrCad_cger_J = Nothing
+			_DataCad_cger_J = Nothing
+			_AtInat_cger_J = Nothing
+			_NumVcwf_cger_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

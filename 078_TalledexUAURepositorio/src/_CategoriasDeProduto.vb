@@ -664,6 +664,10 @@ Public MustInherit Class _CategoriasDeProduto
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_cger_J = Nothing
+            Me._Desc_cger_J = Nothing
+            Me._Anexos_Cger_J = Nothing
+            Me._AtInat_cger_J = Nothing
         End Sub
 
         <System.Runtime.InteropServices.ComVisible(False)>

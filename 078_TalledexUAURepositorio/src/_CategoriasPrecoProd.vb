@@ -672,6 +672,13 @@ Public MustInherit Class _CategoriasPrecoProd
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProd_cpp_J = Nothing
+            _Codigo_cpp_J = Nothing
+            _Data_cpp_J = Nothing
+            _Valor_cpp_J = Nothing
+            _Login_cpp_J = Nothing
+            _Quando_cpp_J = Nothing
+            _Empresa_cpp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

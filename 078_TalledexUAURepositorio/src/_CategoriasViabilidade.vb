@@ -1630,11 +1630,23 @@ Public MustInherit Class _CategoriasViabilidade
         End Sub
 
         ''' <summary>
-        ''' This empties the dictionary on the JoinParameter only. The _J fields and the tear-off
-        ''' held by this JoinClause keep whatever conditions they cached before the call.
+        ''' This empties the dictionary on the JoinParameter and sets the _J fields of this
+        ''' JoinClause back to Nothing, so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodCatViab_cviab_J = Nothing
+            Me._Desc_cviab_J = Nothing
+            Me._Custo_cviab_J = Nothing
+            Me._Tipo_cviab_J = Nothing
+            Me._Porc_cviab_J = Nothing
+            Me._UsrCad_cviab_J = Nothing
+            Me._DataCad_cviab_J = Nothing
+            Me._UsrAlt_cviab_J = Nothing
+            Me._DataAlt_cviab_J = Nothing
+            Me._Anexos_cviab_J = Nothing
+            Me._VGV_cviab_J = Nothing
+            Me._AtInat_cviab_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

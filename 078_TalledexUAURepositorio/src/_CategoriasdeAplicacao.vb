@@ -645,6 +645,9 @@ Public MustInherit Class _CategoriasdeAplicacao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodCategAplic_capl_J = Nothing
+			Me._Descr_capl_J = Nothing
+			Me._Anexos_capl_J = Nothing
 		End Sub
 
 		''' <summary>

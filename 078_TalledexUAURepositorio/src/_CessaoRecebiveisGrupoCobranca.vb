@@ -857,6 +857,13 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobranca
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Id_crgc_J = Nothing
+            _Descricao_crgc_J = Nothing
+            _Comprador_crgc_J = Nothing
+            _UsrCad_crgc_J = Nothing
+            _DataCad_crgc_J = Nothing
+            _Ativo_crgc_J = Nothing
+            _Anexos_crgc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

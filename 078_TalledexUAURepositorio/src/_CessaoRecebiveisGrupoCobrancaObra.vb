@@ -1657,9 +1657,19 @@ Partial Public Class _CessaoRecebiveisGrupoCobrancaObra
         End Sub
 
         Protected Sub ClearJoinConditions()
-            ' Empties the condition dictionary of this join. The _*_J fields are not reset
-            ' here and keep the references they already hold.
+            ' Empties the condition dictionary of this join, then sets the _*_J fields
+            ' back to Nothing.
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_crgco_J = Nothing
+            Me._IdCrgc_crgco_J = Nothing
+            Me._Empresa_crgco_J = Nothing
+            Me._Obra_crgco_J = Nothing
+            Me._NumPcbPix_crgco_J = Nothing
+            Me._NumPcbAvulso_crgco_J = Nothing
+            Me._NumPcbRemessa_crgco_J = Nothing
+            Me._NumTerminal_crgco_J = Nothing
+            Me._UsrCad_crgco_J = Nothing
+            Me._DataCad_crgco_J = Nothing
         End Sub
 
         REM Função que irá empilhar uma condição na declaração JOIN, tendo como base a entity corrente

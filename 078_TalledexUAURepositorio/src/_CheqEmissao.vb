@@ -2558,11 +2558,29 @@ Public MustInherit Class _CheqEmissao
 		End Sub
 
 		''' <summary>
-		''' This clears all stored conditions but not the cached _J fields. A later read of a
-		''' cached property returns the removed condition without adding it back.
+		''' This clears all stored conditions and the cached _J fields, so a later read of a
+		''' property registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_chq_J = Nothing
+			Me._NumBank_Chq_J = Nothing
+			Me._Num_Chq_J = Nothing
+			Me._Valor_Chq_J = Nothing
+			Me._Conta_Chq_J = Nothing
+			Me._Data_Chq_J = Nothing
+			Me._Nominal_Chq_J = Nothing
+			Me._Tipo_Chq_J = Nothing
+			Me._Obra_Chq_J = Nothing
+			Me._NumProc_Chq_J = Nothing
+			Me._NumParc_Chq_J = Nothing
+			Me._QuantProc_Chq_J = Nothing
+			Me._Status_Chq_J = Nothing
+			Me._Pago_Chq_J = Nothing
+			Me._DataComp_Chq_J = Nothing
+			Me._ValorComp_Chq_J = Nothing
+			Me._CodForn_Chq_J = Nothing
+			Me._Anexos_chq_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim j As JoinCondition

@@ -906,6 +906,11 @@ Public MustInherit Class _CidadeDePara
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCid_Ciddp_J = Nothing
+            _CodigoExterno_Ciddp_J = Nothing
+            _UsrAlt_Ciddp_J = Nothing
+            _DataAlt_Ciddp_J = Nothing
+            _Tipo_Ciddp_J = Nothing
         End Sub
 
         ''' <summary>

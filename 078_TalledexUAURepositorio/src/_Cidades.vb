@@ -1314,6 +1314,19 @@ End Function
             ''' </summary>
             Protected Sub ClearJoinConditions()
                 Me._joinparameter.JoinConditions.Clear()
+                Me._Num_cid_J = Nothing
+                Me._Desc_cid_J = Nothing
+                Me._DescUF_cid_J = Nothing
+                Me._CodIBGE_cid_J = Nothing
+                Me._UsrCad_cid_J = Nothing
+                Me._DataCad_cid_J = Nothing
+                Me._CodNacao_cid_J = Nothing
+                Me._CodDIMOB_Cid_J = Nothing
+                Me._CodMunicipio_cid_J = Nothing
+                Me._AtInat_cid_J = Nothing
+                Me._CodSIAF_cid_J = Nothing
+                Me._CodigoDNE_cid_J = Nothing
+                Me._AmbienteEmissaoNFSe_cid_J = Nothing
             End Sub
 
 

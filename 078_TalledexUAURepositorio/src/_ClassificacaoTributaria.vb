@@ -1310,6 +1310,17 @@ Public MustInherit Class _ClassificacaoTributaria
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ct_J = Nothing
+            Me._NumST_ct_J = Nothing
+            Me._Codigo_ct_J = Nothing
+            Me._Descricao_ct_J = Nothing
+            Me._AtInat_ct_J = Nothing
+            Me._UsrCad_ct_J = Nothing
+            Me._DataCad_ct_J = Nothing
+            Me._PorcentReducaoCBS_ct_J = Nothing
+            Me._PorcentReducaoIBS_ct_J = Nothing
+            Me._TributacaoRegular_ct_J = Nothing
+            Me._TipoAliquota_ct_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1021,6 +1021,11 @@ Public MustInherit Class _CntDesembolso
 		End Sub
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_cd_J = Nothing
+			Me._Obra_cd_J = Nothing
+			Me._Mes_cd_J = Nothing
+			Me._Valor_cd_J = Nothing
+			Me._Anexos_cd_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Igual) As Talledex.UAU.DAL.JoinCondition
 			Dim ColumnName As String

@@ -1256,6 +1256,14 @@ Public MustInherit Class _CobrancaCarteira
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Banco_cbc_J = Nothing
+			_TipoCobranca_cbc_J = Nothing
+			_Carteira_cbc_J = Nothing
+			_Descr_cbc_J = Nothing
+			_ImprimeBol_cbc_J = Nothing
+			_StatusArquivo_cbc_J = Nothing
+			_StatusImpres_cbc_J = Nothing
+			_Registrada_cbc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1431,6 +1431,19 @@ Public MustInherit Class _CobrancaCompartilhada
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ccp_J = Nothing
+            _CodPesPcb_ccp_J = Nothing
+            _AgenciaPcb_ccp_J = Nothing
+            _ContaPcb_ccp_J = Nothing
+            _PorcComp_ccp_J = Nothing
+            _DataCad_ccp_J = Nothing
+            _UsrCad_ccp_J = Nothing
+            _NumCbc_ccp_J = Nothing
+            _BancoPcb_ccp_J = Nothing
+            _EmpresaBanco_ccp_J = Nothing
+            _CapCredito_ccp_J = Nothing
+            _ObraCredito_ccp_J = Nothing
+            _CodReceptor_ccp_J = Nothing
         End Sub
 
         ''' <summary>

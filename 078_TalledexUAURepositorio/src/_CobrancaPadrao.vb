@@ -801,6 +801,10 @@ Public MustInherit Class _CobrancaPadrao
 	
 		Protected Sub ClearJoinConditions() 
 			Me._joinparameter.JoinConditions.Clear()			
+			Me._Banco_cbp_J = Nothing
+			Me._TipoCobranca_cbp_J = Nothing
+			Me._DescrPadrao_cbp_J = Nothing
+			Me._Status_cbp_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

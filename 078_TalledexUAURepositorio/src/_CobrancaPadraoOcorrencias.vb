@@ -1038,6 +1038,11 @@ Private fields As MyFields = New MyFields()
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Banco_cpo_J = Nothing
+            Me._TipoCobranca_cpo_J = Nothing
+            Me._CodigoOcorrencia_cpo_J = Nothing
+            Me._Tipo_cpo_J = Nothing
+            Me._Descricao_cpo_J = Nothing
         End Sub
 
 

@@ -1039,6 +1039,12 @@ Public MustInherit Class _CobrancaPadraoOcorrenciasMotivo
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()		
+			Me._Banco_cpom_J = Nothing
+			Me._TipoCobranca_cpom_J = Nothing
+			Me._CodigoOcorrencia_cpom_J = Nothing
+			Me._Tipo_cpom_J = Nothing
+			Me._CodigoMotivo_cpom_J = Nothing
+			Me._Descricao_cpom_J = Nothing
 		End Sub		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 

@@ -1261,6 +1261,12 @@ Public MustInherit Class _CodFiscal
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodFisc_cf_J = Nothing
+            Me._Natureza_cf_J = Nothing
+            Me._Anexos_cf_J = Nothing
+            Me._UsrCad_cf_J = Nothing
+            Me._DataCad_cf_J = Nothing
+            Me._AtInat_cf_J = Nothing
 
         End Sub
 

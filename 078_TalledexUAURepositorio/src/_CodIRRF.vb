@@ -271,6 +271,8 @@ Public MustInherit Class _CodIRRF
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cod_IRRF_J = Nothing
+			Me._Descricao_IRRF_J = Nothing
 		End Sub
 		
 		''' <summary>

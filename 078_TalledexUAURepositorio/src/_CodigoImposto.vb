@@ -2629,6 +2629,31 @@ Public MustInherit Class _CodigoImposto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumImp_Cimp_J = Nothing
+			Me._CodImposto_Cimp_J = Nothing
+			Me._Descr_Cimp_J = Nothing
+			Me._DataCad_Cimp_J = Nothing
+			Me._UsrCad_Cimp_J = Nothing
+			Me._AtInat_Cimp_J = Nothing
+			Me._Variacao_Cimp_J = Nothing
+			Me._Periodicidade_Cimp_J = Nothing
+			Me._DebitoScpInc_Cimp_J = Nothing
+			Me._Num_Cimp_J = Nothing
+			Me._CodFornProc_Cimp_J = Nothing
+			Me._NominalProc_Cimp_J = Nothing
+			Me._CodTv_Cimp_J = Nothing
+			Me._CodigoCMF_Cimp_J = Nothing
+			Me._HistLanc_Cimp_J = Nothing
+			Me._HistLancPago_Cimp_J = Nothing
+			Me._RegTributario_Cimp_J = Nothing
+			Me._FornProcPrincipal_Cimp_J = Nothing
+			Me._TipoPgto_Cimp_J = Nothing
+			Me._CapImpostoReceita_cimp_J = Nothing
+			Me._HistLancTxAdm_Cimp_J = Nothing
+			Me._NumCidade_Cimp_J = Nothing
+			Me._EnviarDCTF_Cimp_J = Nothing
+			Me._CAPReceitaVenda_cimp_J = Nothing
+			Me._HistLancReceitaVenda_cimp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

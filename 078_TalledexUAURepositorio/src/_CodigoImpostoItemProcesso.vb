@@ -787,11 +787,15 @@ Public MustInherit Class _CodigoImpostoItemProcesso
         End Sub
 
         ''' <summary>
-        ''' Clears the JoinParameter's conditions. The cached _J fields in this wrapper are left
-        ''' as they were.
+        ''' Clears the JoinParameter's conditions. The cached _J fields in this wrapper are set
+        ''' back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCimp_cimpi_J = Nothing
+            Me._CodIns_cimpi_J = Nothing
+            Me._Tipo_cimpi_J = Nothing
+            Me._Cap_cimpi_J = Nothing
         End Sub
 
         ''' <summary>

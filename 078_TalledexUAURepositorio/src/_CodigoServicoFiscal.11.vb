@@ -115,10 +115,70 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 
         ''' <summary>
         ''' Protected, so only this class and derived classes can drop the join's conditions. The
-        ''' cached per-column fields are left as they are.
+        ''' cached per-column fields are set back to Nothing as well.
         ''' </summary>
         Protected Sub ClearJoinConditions()
          	Me._joinparameter.JoinConditions.Clear()
+         	Me._Num_csf_J = Nothing
+         	Me._Descr_csf_J = Nothing
+         	Me._PorcBaseCalculoIRRF_csf_J = Nothing
+         	Me._PorcIRRF_csf_J = Nothing
+         	Me._DeduzirNfIRRF_csf_J = Nothing
+         	Me._ReterINSSMenorQueMinimo_csf_J = Nothing
+         	Me._PorcBaseCalculoINSS_csf_J = Nothing
+         	Me._PorcINSS_csf_J = Nothing
+         	Me._DeduzirNfINSS_csf_J = Nothing
+         	Me._PorcBaseCalculoPIS_csf_J = Nothing
+         	Me._PorcPIS_csf_J = Nothing
+         	Me._DeduzirNfPIS_csf_J = Nothing
+         	Me._PorcBaseCalculoCOFINS_csf_J = Nothing
+         	Me._PorcCOFINS_csf_J = Nothing
+         	Me._DeduzirNfCOFINS_csf_J = Nothing
+         	Me._PorcBaseCalculoCSLL_csf_J = Nothing
+         	Me._PorcCSLL_csf_J = Nothing
+         	Me._DeduzirNfCSLL_csf_J = Nothing
+         	Me._UsrCad_csf_J = Nothing
+         	Me._DataCad_csf_J = Nothing
+         	Me._AtInat_csf_J = Nothing
+         	Me._NumCimpIRRF_csf_J = Nothing
+         	Me._NumCimpPIS_csf_J = Nothing
+         	Me._NumCimpCOFINS_csf_J = Nothing
+         	Me._NumCimpCSLL_csf_J = Nothing
+         	Me._NumCimpINSS_csf_J = Nothing
+         	Me._PorcBaseCalculoISS_csf_J = Nothing
+         	Me._PorcISS_csf_J = Nothing
+         	Me._DeduzirNfISS_csf_J = Nothing
+         	Me._NumCimpISS_csf_J = Nothing
+         	Me._UsoPara_csf_J = Nothing
+         	Me._CodigoTtsr_csf_J = Nothing
+         	Me._PorcBaseCalculoINSSAdicional_csf_J = Nothing
+         	Me._PorcINSSAdicional_csf_J = Nothing
+         	Me._DeduzirNfINSSAdicional_csf_J = Nothing
+         	Me._TipoINSSAdicional_csf_J = Nothing
+         	Me._CodigoCsrf_csf_J = Nothing
+         	Me._CapISS_csf_J = Nothing
+         	Me._CapIRRF_csf_J = Nothing
+         	Me._CapPIS_csf_J = Nothing
+         	Me._CapCOFINS_csf_J = Nothing
+         	Me._CapCSLL_csf_J = Nothing
+         	Me._CapINSS_csf_J = Nothing
+         	Me._CodigoTnrr_csf_J = Nothing
+         	Me._CodigoNbs_csf_J = Nothing
+         	Me._NumSTCBSIBS_csf_J = Nothing
+         	Me._NumClassTrib_csf_J = Nothing
+         	Me._NumCimpCBS_csf_J = Nothing
+         	Me._NumCimpIBSUF_csf_J = Nothing
+         	Me._NumCimpIBSMun_csf_J = Nothing
+         	Me._CapCBS_csf_J = Nothing
+         	Me._CapIBSUF_csf_J = Nothing
+         	Me._CapIBSMun_csf_J = Nothing
+         	Me._PorcentReducaoCBS_csf_J = Nothing
+         	Me._PorcentReducaoIBS_csf_J = Nothing
+         	Me._CodigoTctn_csf_J = Nothing
+         	Me._NumSTCBSIBSReg_csf_J = Nothing
+         	Me._NumClassTribReg_csf_J = Nothing
+         	Me._CodigoTiop_csf_J = Nothing
+         	Me._TipoOperacao_csf_J = Nothing
         End Sub	
 
         ''' <summary>
@@ -163,8 +223,8 @@ Partial Public MustInherit Class _CodigoServicoFiscal
             Get
                 ' The condition is fetched from TearOff on the first read and cached. Later reads
                 ' return the same JoinCondition without asking TearOff again. ClearJoinConditions
-                ' empties only the join parameter's conditions, not these cached fields, so after
-                ' a clear this property still returns the earlier object. Every column property
+                ' also sets these cached fields back to Nothing, so after a clear this property
+                ' asks TearOff again and registers a new condition. Every column property
                 ' below follows this same pattern.
                 If _Num_csf_J Is Nothing Then
                     _Num_csf_J = TearOff.Num_csf
@@ -174,8 +234,8 @@ Partial Public MustInherit Class _CodigoServicoFiscal
         End Property
 
         ''' <summary>
-        ''' Stays Nothing until Num_csf is first read, then holds that condition for the life of
-        ''' this JoinClause.
+        ''' Stays Nothing until Num_csf is first read, then holds that condition until
+        ''' ClearJoinConditions sets it back to Nothing.
         ''' </summary>
         Private _Num_csf_J As JoinCondition = Nothing
 

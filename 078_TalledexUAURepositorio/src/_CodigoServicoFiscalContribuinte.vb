@@ -1000,6 +1000,12 @@ Public MustInherit Class _CodigoServicoFiscalContribuinte
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_csfc_J = Nothing
+			Me._NumCsf_csfc_J = Nothing
+			Me._PorcBaseCalculoISS_csfc_J = Nothing
+			Me._PorcISS_csfc_J = Nothing
+			Me._DeduzirNfISS_csfc_J = Nothing
+			Me._Empresa_csfc_J = Nothing
 		End Sub		
 
 		Public Function AddJoinCondition(

@@ -2730,6 +2730,31 @@ Public MustInherit Class _CodigoServicoFiscalPessoa
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCsf_csfp_J = Nothing
+            _CodPes_csfp_J = Nothing
+            _PorcBaseCalculoISS_csfp_J = Nothing
+            _PorcISS_csfp_J = Nothing
+            _DeduzirNfISS_csfp_J = Nothing
+            _PorcBaseCalculoIRRF_csfp_J = Nothing
+            _PorcIRRF_csfp_J = Nothing
+            _DeduzirNfIRRF_csfp_J = Nothing
+            _ReterINSSMenorQueMinimo_csfp_J = Nothing
+            _PorcBaseCalculoINSS_csfp_J = Nothing
+            _PorcINSS_csfp_J = Nothing
+            _DeduzirNfINSS_csfp_J = Nothing
+            _PorcBaseCalculoPIS_csfp_J = Nothing
+            _PorcPIS_csfp_J = Nothing
+            _DeduzirNfPIS_csfp_J = Nothing
+            _PorcBaseCalculoCOFINS_csfp_J = Nothing
+            _PorcCOFINS_csfp_J = Nothing
+            _DeduzirNfCOFINS_csfp_J = Nothing
+            _PorcBaseCalculoCSLL_csfp_J = Nothing
+            _PorcCSLL_csfp_J = Nothing
+            _DeduzirNfCSLL_csfp_J = Nothing
+            _PorcBaseCalculoINSSAdicional_csfp_J = Nothing
+            _PorcINSSAdicional_csfp_J = Nothing
+            _DeduzirNfINSSAdicional_csfp_J = Nothing
+            _TipoINSSAdicional_csfp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter,

@@ -593,6 +593,8 @@ Public MustInherit Class _CombEquipamento
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodTComb_Cequ_J = Nothing
+			Me._NumPatEqu_Cequ_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _CombEquipamento.JoinClause,ByVal ColumnParameter as UAUADODB.Parameter,Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -2527,6 +2527,26 @@ Public MustInherit Class _ComentFornCot
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cfc_J = Nothing
+            Me._NumCot_cfc_J = Nothing
+            Me._CodForn_cfc_J = Nothing
+            Me._NumCondPgto_cfc_J = Nothing
+            Me._TipoComent_cfc_J = Nothing
+            Me._DtVencIni_cfc_J = Nothing
+            Me._EfetPgtoParc_cfc_J = Nothing
+            Me._QtdeParc_cfc_J = Nothing
+            Me._IntevParc_cfc_J = Nothing
+            Me._ObsPgto_cfc_J = Nothing
+            Me._ObsEntrega_cfc_J = Nothing
+            Me._TipoPgto_cfc_J = Nothing
+            Me._TemFrete_cfc_J = Nothing
+            Me._DiaIniVenc_cfc_J = Nothing
+            Me._QtdeEnt_cfc_J = Nothing
+            Me._IntervEnt_cfc_J = Nothing
+            Me._TipoCarencia_cfc_J = Nothing
+            Me._QtdeDiasEntr_cfc_J = Nothing
+            Me._ObsEntregaPersonalizada_cfc_J = Nothing
+            Me._ObsPgtoPersonalizada_cfc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1473,6 +1473,16 @@ Public Sub Item(ByVal Index As Integer)
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumDoc_Com_J = Nothing
+			Me._User_Com_J = Nothing
+			Me._DataHora_Com_J = Nothing
+			Me._Tipo_Com_J = Nothing
+			Me._UsrLogin_Com_J = Nothing
+			Me._CodGrupo_Com_J = Nothing
+			Me._Empresa_Com_J = Nothing
+			Me._Comentario_Com_J = Nothing
+			Me._Categoria_Com_J = Nothing
+			Me._Excluido_Com_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(  ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As  WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

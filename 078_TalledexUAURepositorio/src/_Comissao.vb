@@ -1577,6 +1577,20 @@ Public MustInherit Class _Comissao
 		''' </summary>
 		Protected  Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Descr_com_J = Nothing
+			Me._Padrao_com_J = Nothing
+			Me._DataCad_com_J = Nothing
+			Me._UsrCad_com_J = Nothing
+			Me._ValidarTotComissao_com_J = Nothing
+			Me._Num_com_J = Nothing
+			Me._NumCfc_com_J = Nothing
+			Me._DataInicio_com_J = Nothing
+			Me._DataTermino_com_J = Nothing
+			Me._AtInat_com_J = Nothing
+			Me._FaixaInicial_com_J = Nothing
+			Me._FaixaFinal_com_J = Nothing
+			Me._Excepcional_com_J = Nothing
+			Me._BloquearBonificacao_com_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -1032,6 +1032,13 @@ Private _joins As JoinsProxy = Nothing
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cfc_J = Nothing
+            _Tipo_cfc_J = Nothing
+            _Descr_cfc_J = Nothing
+            _Valor_cfc_J = Nothing
+            _UsrCad_cpc_J = Nothing
+            _DataCad_cpc_J = Nothing
+            _AtInat_cfc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter,

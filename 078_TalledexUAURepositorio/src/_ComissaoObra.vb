@@ -792,10 +792,15 @@ Partial Public MustInherit Class _ComissaoObra
 
         ''' <summary>
         ''' Removes every condition on this join, including those held in the cached fields of
-        ''' this wrapper, which still point to the removed objects.
+        ''' this wrapper, which are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cob_J = Nothing
+            Me._Obra_cob_J = Nothing
+            Me._NumCom_cob_J = Nothing
+            Me._DataCad_cob_J = Nothing
+            Me._UsrCad_cob_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1329,6 +1329,18 @@ Public MustInherit Class _ComissaoParcelamento : Inherits Talledex.UAU.DAL.SqlCl
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodCargo_cop_J = Nothing
+            Me._CodHrq_cop_J = Nothing
+            Me._NumParcel_cop_J = Nothing
+            Me._PorcentRec_cop_J = Nothing
+            Me._PorcentParcCom_cop_J = Nothing
+            Me._NumCom_cop_J = Nothing
+            Me._NumParcelaVenda_cop_J = Nothing
+            Me._FormaLiberacao_cop_J = Nothing
+            Me._CodPrimeiroIntegrante_cop_J = Nothing
+            Me._CodStatusEscritura_cop_J = Nothing
+            Me._TipoPar_cop_J = Nothing
+            Me._ParcelamentoAut_cop_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause,ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -874,6 +874,14 @@ Public MustInherit Class _ComissaoParcelasCalculo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCfc_cpc_J = Nothing
+            Me._Num_cpc_J = Nothing
+            Me._TipoPar_cpc_J = Nothing
+            Me._Tipo_cpc_J = Nothing
+            Me._Valor_cpc_J = Nothing
+            Me._NumParc_cpc_J = Nothing
+            Me._UsrCad_cpc_J = Nothing
+            Me._DataCad_cpc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

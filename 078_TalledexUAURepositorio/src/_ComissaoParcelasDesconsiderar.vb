@@ -986,6 +986,11 @@ Public MustInherit Class _ComissaoParcelasDesconsiderar
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cpd_J = Nothing
+            _NumCfc_cpd_J = Nothing
+            _TipoPar_cpd_J = Nothing
+            _UsrCad_cpd_J = Nothing
+            _DataCad_cpd_J = Nothing
         End Sub
 
         ''' <summary>

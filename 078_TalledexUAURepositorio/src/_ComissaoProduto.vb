@@ -747,6 +747,10 @@ Public MustInherit Class _ComissaoProduto
 
 		Protected Sub ClearJoinConditions()
 		   Me._joinparameter.JoinConditions.Clear()
+		   Me._NumCom_cpr_J = Nothing
+		   Me._NumProd_cpr_J = Nothing
+		   Me._DataCad_cpr_J = Nothing
+		   Me._UsrCad_cpr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, 

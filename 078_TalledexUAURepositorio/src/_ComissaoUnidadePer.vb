@@ -1112,6 +1112,12 @@ Public MustInherit Class _ComissaoUnidadePer
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCom_cup_J = Nothing
+			_EmpresaUnid_cup_J = Nothing
+			_ProdUnid_cup_J = Nothing
+			_NumPerUnid_cup_J = Nothing
+			_DataCad_cup_J = Nothing
+			_UsrCad_cup_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

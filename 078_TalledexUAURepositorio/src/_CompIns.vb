@@ -1724,6 +1724,24 @@ Public MustInherit Class _CompIns
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_cins_J = Nothing
+			Me._Obra_cins_J = Nothing
+			Me._Item_cins_J = Nothing
+			Me._Mes_cins_J = Nothing
+			Me._Comp_cins_J = Nothing
+			Me._Prod_cins_J = Nothing
+			Me._Contrato_cins_J = Nothing
+			Me._Ins_cins_J = Nothing
+			Me._Coef_cins_J = Nothing
+			Me._CoefOri_cins_J = Nothing
+			Me._Preco_cins_J = Nothing
+			Me._Anexos_Cins_J = Nothing
+			Me._EmpresaI_Cins_J = Nothing
+			Me._PrecoSaldo_Cins_J = Nothing
+			Me._PrecoRealizado_Cins_J = Nothing
+			Me._ValorComp_cins_J = Nothing
+			Me._ValorAjuste_Cins_J = Nothing
+			Me._ValorEstorno_Cins_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -4067,11 +4067,42 @@ Public MustInherit Class _CompInsGeral
 		End Sub
 
 		''' <summary>
-		''' Clears only the conditions of the JoinParameter. The _X_J fields of this wrapper keep
-		''' their references.
+		''' Clears the conditions of the JoinParameter and sets the _X_J fields of this wrapper
+		''' back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Comp_cins_J = Nothing
+			_Ins_cins_J = Nothing
+			_Coef_cins_J = Nothing
+			_Tins_cins_J = Nothing
+			_Tvenc_cins_J = Nothing
+			_Preco_cins_J = Nothing
+			_Moeda_cins_J = Nothing
+			_DtCot_cins_J = Nothing
+			_Compra_cins_J = Nothing
+			_Antec_cins_J = Nothing
+			_Util_cins_J = Nothing
+			_NCompra_cins_J = Nothing
+			_Est_cins_J = Nothing
+			_TPagto_cins_J = Nothing
+			_Categ_cins_J = Nothing
+			_IntExt_cins_J = Nothing
+			_G1G2_cins_J = Nothing
+			_Cap_cins_J = Nothing
+			_Mao_cins_J = Nothing
+			_Encargo_cins_J = Nothing
+			_TCompra_cins_J = Nothing
+			_NTVenc_cins_J = Nothing
+			_DtVenc_cins_J = Nothing
+			_Tipo_cins_J = Nothing
+			_CoefProd_cins_J = Nothing
+			_CoefImProd_cins_J = Nothing
+			_DMT_cins_J = Nothing
+			_PrecoImProd_cins_J = Nothing
+			_CivilPes_cins_J = Nothing
+			_Anexos_Cins_J = Nothing
+			_Unid_cins_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -59,6 +59,20 @@ Partial Class _CompInsMatriz
 		
 		Protected Sub ClearJoinConditions()
 			Me.m_JoinParameter.JoinConditions.Clear()
+			Me.m_Empresa_CinsM_J = Nothing
+			Me.m_Obra_CinsM_J = Nothing
+			Me.m_Item_CInsM_J = Nothing
+			Me.m_Serv_CInsM_J = Nothing
+			Me.m_Prod_CInsM_J = Nothing
+			Me.m_Contrato_CInsM_J = Nothing
+			Me.m_Ins_CinsM_J = Nothing
+			Me.m_Coef_CinsM_J = Nothing
+			Me.m_Preco_CInsM_J = Nothing
+			Me.m_UsrCad_CinsM_J = Nothing
+			Me.m_DataCad_CInsM_J = Nothing
+			Me.m_UsrAlt_CInsM_J = Nothing
+			Me.m_DataAlt_CInsM_J = Nothing
+			Me.m_Anexos_CInsM_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1496,11 +1496,38 @@ Public MustInherit Class _Composicoes
         End Sub
 
         ''' <summary>
-        ''' Clears the conditions on the JoinParameter only. Conditions already cached in this
-        ''' wrapper's _X_J fields stay there, so their getters keep returning the removed objects.
+        ''' Clears the conditions on the JoinParameter and sets this wrapper's _X_J fields back to
+        ''' Nothing, so their getters register new conditions on the next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Cod_comp_J = Nothing
+            _Descr_comp_J = Nothing
+            _Unid_comp_J = Nothing
+            _Prod_comp_J = Nothing
+            _Obrig_comp_J = Nothing
+            _Acab_comp_J = Nothing
+            _Custo_comp_J = Nothing
+            _Status_comp_J = Nothing
+            _UsrCad_comp_J = Nothing
+            _CivilPes_comp_J = Nothing
+            _AtInat_comp_J = Nothing
+            _DataCad_comp_J = Nothing
+            _UsrAlt_comp_J = Nothing
+            _DataAlt_comp_J = Nothing
+            _Anexos_Comp_J = Nothing
+            _Categ_comp_J = Nothing
+            _Cap_Comp_J = Nothing
+            _NCM_comp_J = Nothing
+            _CapEstorno_comp_J = Nothing
+            _NumApi_comp_J = Nothing
+            _NumCsf_comp_J = Nothing
+            _CEST_comp_J = Nothing
+            _CapTransacaoFin_comp_J = Nothing
+            _CategMovFin_comp_J = Nothing
+            _PorcTolEntrega_comp_J = Nothing
+            _PorcTotPrecoUnit_comp_J = Nothing
+            _PorcTotPrecoUnitReducao_comp_J = Nothing
         End Sub
 
         ''' <summary>

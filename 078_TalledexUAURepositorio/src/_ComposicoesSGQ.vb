@@ -480,6 +480,14 @@ End Property
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me.CodComp_comp_J = Nothing
+            Me.Crite_comp_J = Nothing
+            Me.Tipo_comp_J = Nothing
+            Me.Iden_comp_J = Nothing
+            Me.Orienta_comp_J = Nothing
+            Me.Obs_comp_J = Nothing
+            Me.Verifi_comp_J = Nothing
+            Me.Controlar_Comp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1617,6 +1617,17 @@ Public MustInherit Class _CondicaoAmbientalTrabalho
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_cAmbTrab_J = Nothing
+			Me._NumGExp_cAmbTrab_J = Nothing
+			Me._NumCapRH_cAmbTrab_J = Nothing
+			Me._DataInicio_cAmbTrab_J = Nothing
+			Me._DescrAtivDes_cAmbTrab_J = Nothing
+			Me._TipoEstabAmb_cAmbTrab_J = Nothing
+			Me._CodEmp_cAmbTrab_J = Nothing
+			Me._CodObra_cAmbTrab_J = Nothing
+			Me._Anexo_cAmbTrab_J = Nothing
+			Me._UsrAlt_cAmbTrab_J = Nothing
+			Me._DataAlt_cAmbTrab_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1261,10 +1261,23 @@ Public MustInherit Class _ConfigAprovacaoGrupoDeEmpresa
 	
 			''' <summary>
 			''' Clears every condition on the shared JoinParameter. The _J caches of this wrapper
-			''' still refer to the removed conditions afterwards.
+			''' are also set back to Nothing.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._CodGrpEmp_caep_J = Nothing
+				Me._NumAprovacaoContrato_caep_J = Nothing
+				Me._NumAprovacaoMedicao_caep_J = Nothing
+				Me._NumAprovacaoSolicitacaoPgto_caep_J = Nothing
+				Me._NumAprovacaoEmissaoPgto_caep_J = Nothing
+				Me._NumAprovacaoItensPedido_caep_J = Nothing
+				Me._NumAprovacaoSimulacao_caep_J = Nothing
+				Me._NumAprovacaoCotacaoPorObra_caep_J = Nothing
+				Me._NumAprovacaoItensExtrapolados_caep_J = Nothing
+				Me._NumAprovacaoRequisicao_caep_J = Nothing
+				Me._UtilizarAprovacoes_caep_J = Nothing
+				Me._NumAprovFechaCompra_caep_J = Nothing
+				Me._NumAprovacaoFatDireto_caep_J = Nothing
 			End Sub
 	
 			Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

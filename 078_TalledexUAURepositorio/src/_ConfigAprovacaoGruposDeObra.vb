@@ -1675,6 +1675,18 @@ Public MustInherit Class _ConfigAprovacaoGruposDeObra
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodGrpObra_caeo_J = Nothing
+			Me._NumAprovacaoContrato_caeo_J = Nothing
+			Me._NumAprovacaoMedicao_caeo_J = Nothing
+			Me._NumAprovacaoSolicitacaoPgto_caeo_J = Nothing
+			Me._NumAprovacaoItensPedido_caeo_J = Nothing
+			Me._NumAprovacaoCotacaoPorObra_caeo_J = Nothing
+			Me._NumAprovacaoItensExtrapolados_caeo_J = Nothing
+			Me._NumAprovacaoRequisicao_caeo_J = Nothing
+			Me._UtilizarAprovacoes_caeo_J = Nothing
+			Me._NumAprovFechaCompra_caeo_J = Nothing
+			Me._AlterarParcialContAprov_caeo_J = Nothing
+			Me._NumAprovacaoFatDireto_caeo_J = Nothing
 		End Sub
 
 		''' <summary>

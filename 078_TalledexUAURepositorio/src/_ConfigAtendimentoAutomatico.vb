@@ -718,6 +718,12 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._NumAcao_caa_J = Nothing
+			Me._CodigoCger_caa_J = Nothing
+			Me._NumCcm_caa_J = Nothing
+			Me._GerarAtdEncerrado_caa_J = Nothing
+			Me._DescrAtd_caa_J = Nothing
+			Me._UsrResp_caa_J = Nothing
 		End Sub
 		
 		''' <summary>

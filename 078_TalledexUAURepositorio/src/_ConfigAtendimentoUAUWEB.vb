@@ -1063,6 +1063,13 @@ Public MustInherit Class _ConfigAtendimentoUAUWEB
 			Protected Sub ClearJoinConditions()
 
                 Me._joinparameter.JoinConditions.Clear()
+                Me._Num_CfgAtdWeb_J = Nothing
+                Me._AtInat_CfgAtdWeb_J = Nothing
+                Me._UsrResp_CfgAtdWeb_J = Nothing
+                Me._NumCanalComunicacao_CfgAtdWeb_J = Nothing
+                Me._PermiteAcompanhamento_CfgAtdWeb_J = Nothing
+                Me._RetorAten_CfgAtdWeb_J = Nothing
+                Me._VisualizaAtendCategUauWeb_CfgAtdWeb_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As  WhereParameter.Operand=WhereParameter.Operand.Equal) As JoinCondition

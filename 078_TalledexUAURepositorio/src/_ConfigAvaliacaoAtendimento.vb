@@ -817,6 +817,11 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_caa_J = Nothing
+			_UsrAlt_caa_J = Nothing
+			_Mensagem_caa_J = Nothing
+			_AtInat_caa_J = Nothing
+			_DataAlt_caa_J = Nothing
 		End Sub
 
 		''' <summary>

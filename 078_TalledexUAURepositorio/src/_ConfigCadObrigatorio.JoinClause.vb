@@ -34,6 +34,13 @@ Partial Public MustInherit Class _ConfigCadObrigatorio
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Processo_Obrig_J = Nothing
+            Me._Tabela_Obrig_J = Nothing
+            Me._Descricao_Obrig_J = Nothing
+            Me._Extensao_Obrig_J = Nothing
+            Me._UsrAlt_Obrig_J = Nothing
+            Me._DataAlt_Obrig_J = Nothing
+            Me._Anexos_Obrig_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

@@ -527,6 +527,11 @@ Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._Empresa_ccve_J = Nothing
+           Me._Num_ccve_J = Nothing
+           Me._Descr_ccve_J = Nothing
+           Me._Padrao_ccve_J = Nothing
+           Me._TipoPar_ccve_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(FromJoinClause As _ConfigCapVendaEmpresa.JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

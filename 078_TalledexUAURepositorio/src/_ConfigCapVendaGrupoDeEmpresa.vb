@@ -935,6 +935,10 @@ End Function
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumConfig_ccvge_J = Nothing
+			Me._CodGrpEmp_ccvge_J = Nothing
+			Me._ConfiguracaoCap_ccvge_J = Nothing
+			Me._CAP_ccvge_J = Nothing
 		End Sub
 
 		Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand= WhereParameter.Operand.Equal ) as JoinCondition

@@ -981,6 +981,13 @@ Public MustInherit Class _ConfigCategTributacao
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodTipoTrib_cctrib_J = Nothing
+			Me._TipoImposto_cctrib_J = Nothing
+			Me._AliqImposto_cctrib_J = Nothing
+			Me._CodCatViab_cctrib_J = Nothing
+			Me._CodigoTv_cctrib_J = Nothing
+			Me._UsrAlt_cctrib_J = Nothing
+			Me._DataAlt_cctrib_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -106,6 +106,44 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cca_J = Nothing
+            _Descr_cca_J = Nothing
+            _GerarParcelasDeVendas_cca_J = Nothing
+            _GerarParcelasDeTransFin_cca_J = Nothing
+            _ExecutarTodoDia_cca_J = Nothing
+            _ValorMinimoBoleto_cca_J = Nothing
+            _QtdeMesesVencBoleto_cca_J = Nothing
+            _QtdeMesesGeracaoBoleto_cca_J = Nothing
+            _GerarBoletosAgrupados_cca_J = Nothing
+            _AgruparBoletosContratosDiferentes_cca_J = Nothing
+            _DesconsiderarLinksDasVendas_cca_J = Nothing
+            _EnviarBoletosPorEmail_cca_J = Nothing
+            _ImprimirPersonDoProdNaMsgBoleto_cca_J = Nothing
+            _BoletoComReciboSacadoDetalhado_cca_J = Nothing
+            _BoletoComReciboSacadoDetalhadoShop_cca_J = Nothing
+            _EmailRemetente_cca_J = Nothing
+            _NaoGerarBoletosDadosIncomp_cca_J = Nothing
+            _AcrescentarResiduo_cca_J = Nothing
+            _DataCalculoIgualProrrogacao_cca_J = Nothing
+            _SomenteParcCorrecaoProRata_cca_J = Nothing
+            _NaoIncluirParcStatusEmBanco_cca_J = Nothing
+            _ExcluirBoletosExpirados_cca_J = Nothing
+            _UtilizarFiltrosGeracaoCarne_cca_J = Nothing
+            _QtdeMesesGeracaoBoletoFiltro_cca_J = Nothing
+            _NaoInserirVendasComParcAtrasoFiltro_cca_J = Nothing
+            _DiasCarenciaParcEmAtrasoFiltro_cca_J = Nothing
+            _NaoBuscarParcAposViradaFiltro_cca_J = Nothing
+            _DataCad_cca_J = Nothing
+            _UsrCad_cca_J = Nothing
+            _AtInat_cca_J = Nothing
+            _UtilizarPadraoCobrancaDaObra_cca_J = Nothing
+            _UtilizarPadraoCobrancaAvulsoDaObra_cca_J = Nothing
+            _ExecutarRecorrente_cca_J = Nothing
+            _QtdeDiasVendasCriadas_cca_J = Nothing
+            _NaoUtilizaRegistroOnline_J = Nothing
+            _Antecipado_cca_J = Nothing
+            _ValidarTermo_cca_J = Nothing
+            _SoAgrupaVendaVinc_cca_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

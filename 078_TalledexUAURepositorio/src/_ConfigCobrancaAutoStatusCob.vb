@@ -537,6 +537,10 @@ Public MustInherit Class _ConfigCobrancaAutoStatusCob
 	
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCca_ccasc_J = Nothing
+			_CodigoStc_ccasc_J = Nothing
+			_UsrCad_ccasc_J = Nothing
+			_DataCad_ccasc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -360,9 +360,13 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParc
         End Sub
 
         Protected Sub ClearJoinConditions()
-            ' This empties the conditions stored on the join parameter, but the cached
-            ' condition fields on this clause keep their old references.
+            ' This empties the conditions stored on the join parameter and sets the
+            ' cached condition fields on this clause back to Nothing.
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCca_ccatp_J = Nothing
+            Me._TipoParGerar_ccatp_J = Nothing
+            Me._UsrCad_ccatp_J = Nothing
+            Me._DataCad_ccatp_J = Nothing
         End Sub
 
         ''' <summary>

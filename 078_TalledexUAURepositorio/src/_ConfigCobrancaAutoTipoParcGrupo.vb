@@ -990,6 +990,11 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParcGrupo
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCca_ccatpg_J = Nothing
+			Me._TipoParGerar_ccatpg_J = Nothing
+			Me._TipoParAgrupar_ccatpg_J = Nothing
+			Me._UsrCad_ccatpg_J = Nothing
+			Me._DataCad_ccatpg_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -2042,6 +2042,23 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodGrpEmp_ccep_J = Nothing
+			_ContabilizarPrincipalJurosPrice_ccep_J = Nothing
+			_ContabilizarFolhaEmpPagamento_ccep_J = Nothing
+			_NaoAgruparLancDeposito_ccep_J = Nothing
+			_NaoAgruparLancFolha_ccep_J = Nothing
+			_ProcessarChequeEletronicos_ccep_J = Nothing
+			_ProcessarChequesBorderos_ccep_J = Nothing
+			_NaoQuebrarLinhaContabil_ccep_J = Nothing
+			_ImprimirUsuarioRodapeContabil_ccep_J = Nothing
+			_ContraPartidaExtratoRazao_ccep_J = Nothing
+			_UtilizarHistContabilCAP_ccep_J = Nothing
+			_HistContabilComplementarObrigatorio_ccep_J = Nothing
+			_MostrarNominalHistPadrao_ccep_J = Nothing
+			_ProcessarDescontoAntecipacao_ccep_J = Nothing
+			_JuntarHistPersonCAPHistContabilPadrao_ccep_J = Nothing
+			_ObrigarEscrituracaoECD_ccep_J = Nothing
+			_AgruparLancContrapartida_ccep_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

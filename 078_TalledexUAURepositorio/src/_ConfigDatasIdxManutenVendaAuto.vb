@@ -1092,6 +1092,14 @@ Public MustInherit Class _ConfigDatasIdxManutenVendaAuto
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_cdmv_J = Nothing
+            Me._NumMva_cdmv_J = Nothing
+            Me._CodIdx_cdmv_J = Nothing
+            Me._DataPlanoIndexador_cdmv_J = Nothing
+            Me._NovaDataPlanoIndexador_cdmv_J = Nothing
+            Me._Empresa_cdmv_J = Nothing
+            Me._Obra_cdmv_J = Nothing
+            Me._NumObe_cdmv_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

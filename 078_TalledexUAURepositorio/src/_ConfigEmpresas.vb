@@ -232,6 +232,11 @@ Partial Public MustInherit Class _ConfigEmpresas
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodEmp_cfg_J = Nothing
+            _Tipo_cfg_J = Nothing
+            _CodTipo_cfg_J = Nothing
+            _Configuracao_cfg_J = Nothing
+            _Valor_cfg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

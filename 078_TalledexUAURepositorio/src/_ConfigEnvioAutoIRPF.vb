@@ -1108,6 +1108,13 @@ Public MustInherit Class _ConfigEnvioAutoIRPF
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ceai_J = Nothing
+			Me._UsrCad_ceai_J = Nothing
+			Me._DataCad_ceai_J = Nothing
+			Me._DataBase_ceai_J = Nothing
+			Me._EmailRemetente_ceai_J = Nothing
+			Me._ImpNomeFantasia_ceai_J = Nothing
+			Me._VisualizaDadosConsolVenda_ceai_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -973,6 +973,12 @@ Partial Public MustInherit Class _ConfigEnvioAutoIRPFObra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Obra_ceaio_J = Nothing
+            _Empresa_ceaio_J = Nothing
+            _Num_ceaio_J = Nothing
+            _UsrCad_ceaio_J = Nothing
+            _DataCad_ceaio_J = Nothing
+            _UltimoAnoEnviado_ceaio_J = Nothing
         End Sub
 
         ''' <summary>

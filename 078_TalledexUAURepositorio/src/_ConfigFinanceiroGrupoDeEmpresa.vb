@@ -1819,6 +1819,19 @@ Public MustInherit Class _ConfigFinanceiroGrupoDeEmpresa
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodGrpEmp_cfge_J = Nothing
+			Me._CasasDecimaisPreco_cfge_J = Nothing
+			Me._CidadeImpressaoCheque_cfge_J = Nothing
+			Me._ImpressoraCheque_cfge_J = Nothing
+			Me._PortaComunicaoCheque_cfge_J = Nothing
+			Me._ImprimirDocFiscalCheque_cfge_J = Nothing
+			Me._NominalCheque_cfge_J = Nothing
+			Me._DiasMinPagamento_cfge_J = Nothing
+			Me._ControlarDesembolsoMesObra_cfge_J = Nothing
+			Me._ImprimirSegViaPagamento_cfge_J = Nothing
+			Me._ControlarRetencaoContratual_cfge_J = Nothing
+			Me._InformarDiffValorProcNotaFiscal_cfge_J = Nothing
+			Me._RetencaoEmProcessoPor_cfge_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -2894,6 +2894,29 @@ Public MustInherit Class _ConfigFiscalGrupoDeEmpresa
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodGrpEmp_cfge_J = Nothing
+            Me._NaoTerItensDuplicadoNota_cfge_J = Nothing
+            Me._NaoVincularMesmoDocFiscal_cfge_J = Nothing
+            Me._DesconsiderarZeroAEsquerda_cfge_J = Nothing
+            Me._RegimeTributario_cfge_J = Nothing
+            Me._AliquotaSimples_cfge_J = Nothing
+            Me._OpcaoSimples_cfge_J = Nothing
+            Me._DataInclusaoSimples_cfge_J = Nothing
+            Me._ValMinINSS_cfge_J = Nothing
+            Me._ValMinIRRF_cfge_J = Nothing
+            Me._ValMinPIS_cfge_J = Nothing
+            Me._ValMinCOFINS_cfge_J = Nothing
+            Me._ValMinCSLL_cfge_J = Nothing
+            Me._ValMinISS_cfge_J = Nothing
+            Me._ValMinCSRF_cfge_J = Nothing
+            Me._Provisionamento_cfge_J = Nothing
+            Me._NumApiEntrada_cfge_J = Nothing
+            Me._NumApiSaida_cfge_J = Nothing
+            Me._NumApiEntradaServ_cfge_J = Nothing
+            Me._NumApiSaidaServ_cfge_J = Nothing
+            Me._TipoContribuinteICMS_cfge_J = Nothing
+            Me._CodigoArb_cfge_J = Nothing
+            Me._CalculoICMSDesonerado_cfge_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( FromJoinClause as JoinClause, ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

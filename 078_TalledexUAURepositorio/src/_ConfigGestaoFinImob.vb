@@ -553,10 +553,20 @@ Public MustInherit Class _ConfigGestaoFinImob
 
         ''' <summary>
         ''' Removes every condition of the join, including those made through the tear-off. The
-        ''' cached properties of this wrapper keep returning the removed conditions.
+        ''' cached properties of this wrapper are reset too, so their next read adds a new one.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_cgfi_J = Nothing
+            _Obra_cgfi_J = Nothing
+            _ModeloVenda_cgfi_J = Nothing
+            _NumPcb_cgfi_J = Nothing
+            _TipoCobranca_cgf_J = Nothing
+            _TipoCalculo_cgfi_J = Nothing
+            _TipoParcelaCorrecao_cgfi_J = Nothing
+            _Frequencia_cgfi_J = Nothing
+            _TipoParcelaResidual_cgfi_J = Nothing
+            _GeraCorrecaoAutomatica_cgfi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -511,6 +511,10 @@ Public MustInherit Class _ConfigGestaoFinImobCCorrente
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cgcc_J = Nothing
+            Me._Obra_cgcc_J = Nothing
+            Me._Banco_cgcc_J = Nothing
+            Me._Conta_cgcc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -936,6 +936,10 @@ Public MustInherit Class _ConfigGestaoFinImobEmail
             ' Removes every condition for this join, including those added through the TearOff
             ' properties.
             _joinparameter.JoinConditions.Clear()
+            _Num_cgfie_J = Nothing
+            _Empresa_cgfie_J = Nothing
+            _Obra_cgfie_J = Nothing
+            _TipoRelatorio_cgfie_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

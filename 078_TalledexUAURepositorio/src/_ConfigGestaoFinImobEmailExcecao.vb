@@ -1090,6 +1090,11 @@ Public MustInherit Class _ConfigGestaoFinImobEmailExcecao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cgfiee_J = Nothing
+            _NumConfig_cgfiee_J = Nothing
+            _Empresa_cgfiee_J = Nothing
+            _Obra_cgfiee_J = Nothing
+            _NumVenda_cgfiee_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -977,6 +977,11 @@ Public Class AggregateClause
   
   Protected Sub ClearJoinConditions()
       _joinparameter.JoinConditions.Clear()
+      _Empresa_cgpos_J = Nothing
+      _Obra_cgpos_J = Nothing
+      _TipoPar_cgpos_J = Nothing
+      _Desconto_cgpos_J = Nothing
+      _ParticipaCalculo_cgpos_J = Nothing
   End Sub
       
   Dim _Empresa_cgpos_J As JoinCondition = Nothing

@@ -962,6 +962,10 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasPreFin
 		End Sub
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_cgpre_J = Nothing
+			Me._Obra_cgpre_J = Nothing
+			Me._TipoPar_cgpre_J = Nothing
+			Me._Desconto_cgpre_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As _ConfigGestaoFinImobParcelasPreFin.JoinClause,ColumnParameter As UAUADODB.Parameter, Optional Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As DAL.JoinCondition

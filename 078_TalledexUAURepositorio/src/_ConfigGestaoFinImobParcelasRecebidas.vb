@@ -798,10 +798,13 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasRecebidas
         End Sub
         ''' <summary>
         ''' Removes every condition of this join, including those cached in the _J fields. Those
-        ''' fields still reference the removed objects afterwards.
+        ''' fields are set back to Nothing, so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cgpr_J = Nothing
+            Me._Obra_cgpr_J = Nothing
+            Me._Tipo_cgpr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _

@@ -1375,11 +1375,20 @@ Public MustInherit Class _ConfigIntegracoes
         End Sub
 
         ''' <summary>
-        ''' This removes every condition of the join, but the cached JoinCondition fields of
-        ''' this clause still point to the removed ones.
+        ''' This removes every condition of the join and sets the cached JoinCondition
+        ''' fields of this clause back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ci_J = Nothing
+            _Descricao_ci_J = Nothing
+            _Chave_ci_J = Nothing
+            _Url_ci_J = Nothing
+            _Tipo_ci_J = Nothing
+            _UsrCad_ci_J = Nothing
+            _DataCad_ci_J = Nothing
+            _UsrAlt_ci_J = Nothing
+            _DataAlt_ci_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -913,6 +913,10 @@ Public MustInherit Class _ConfigLGPD
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Tabela_clgpd_J = Nothing
+			Me._Campo_clgpd_J = Nothing
+			Me._Classificacao_clgpd_J = Nothing
+			Me._CodObrigacao_clgpd_J = Nothing
 		End Sub
 		
 		

@@ -756,6 +756,10 @@ Public MustInherit Class _ConfigLayoutTela
 		
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_CfgLt_J = Nothing
+            Me._CodTela_CfgLt_J = Nothing
+            Me._Modelo_CfgLt_J = Nothing
+            Me._UsrConfig_CfgLt_J = Nothing
         End Sub
 		
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -672,6 +672,13 @@ Public MustInherit Class _ConfigManutenVendaAuto
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_mva_J = Nothing
+            _DataManutencao_mva_J = Nothing
+            _Descricao_mva_J = Nothing
+            _UsrCad_mva_J = Nothing
+            _DataCad_mva_J = Nothing
+            _Status_mva_J = Nothing
+            _UtilizaBlocoEtapa_mva_J = Nothing
         End Sub
    
 

@@ -801,6 +801,11 @@ Public MustInherit Class _ConfigMensPes
 
 		Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumTexto_cmp_J = Nothing
+            Me._FisJur_cmp_J = Nothing
+            Me._TipoCli_cmp_J = Nothing
+            Me._Padrao_cmp_J = Nothing
+            Me._TextoCont_cmp_J = Nothing
         End Sub
 
 		''' <summary>

@@ -469,6 +469,13 @@ Public MustInherit Class _ConfigMensProd
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cmp_J = Nothing
+            Me._NumTexto_cmp_J = Nothing
+            Me._NumProd_cmp_J = Nothing
+            Me._Personal_cmp_J = Nothing
+            Me._Padrao_cmp_J = Nothing
+            Me._TextoCont_cmp_J = Nothing
+            Me._TipoDoc_cmp_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1378,6 +1378,24 @@ Public MustInherit Class _ConfigNovoPlanoIdxManutenVendaAuto
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_nvpi_J = Nothing
+			_NumMva_nvpi_J = Nothing
+			_CodIdx_nvpi_J = Nothing
+			_Empresa_nvpi_J = Nothing
+			_Obra_nvpi_J = Nothing
+			_DataInicioVenda_nvpi_J = Nothing
+			_DataFimVenda_nvpi_J = Nothing
+			_TipoPeriodoIndice_nvpi_J = Nothing
+			_DataInicioIndice_nvpi_J = Nothing
+			_DataFimIndice_nvpi_J = Nothing
+			_PrazoMesesIndice_nvpi_J = Nothing
+			_AmortParc_nvpi_J = Nothing
+			_ParcelaPossuiJuros_vnpi_J = Nothing
+			_PorcIniJuros_nvpi_J = Nothing
+			_PorcFimJuros_nvpi_J = Nothing
+			_DataIniAniversarioContr_nvpi_J = Nothing
+			_DataFimAniversarioContr_nvpi_J = Nothing
+			_ObsManutencao_nvpi_J = Nothing
 		End Sub
 
 		''' <summary>

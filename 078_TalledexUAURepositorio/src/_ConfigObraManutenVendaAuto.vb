@@ -492,6 +492,11 @@ Public MustInherit Class _ConfigObraManutenVendaAuto
 	
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Num_comv_J = Nothing
+		_NumMva_comv_J = Nothing
+		_Empresa_comv_J = Nothing
+		_Obra_comv_J = Nothing
+		_NumBoe_comv_J = Nothing
 	End Sub
 	
      Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

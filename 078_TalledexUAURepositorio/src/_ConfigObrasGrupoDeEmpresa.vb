@@ -505,6 +505,12 @@ Public MustInherit Class _ConfigObrasGrupoDeEmpresa
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodGrpEmp_coge_J = Nothing
+			_ControlarAditivoContrato_coge_J = Nothing
+			_ProjecaoContrato_coge_J = Nothing
+			_ContratosVincPlanejamento_coge_J = Nothing
+			_OrdenarPlanejamentoPorItemServ_coge_J = Nothing
+			_ComposicaoEquipesAprovadas_coge_J = Nothing
 		End Sub
 
 		''' <summary>

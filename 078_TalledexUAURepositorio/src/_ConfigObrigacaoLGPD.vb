@@ -378,6 +378,8 @@ Public MustInherit Class _ConfigObrigacaoLGPD
 
         Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Cod_colgpd_J = Nothing
+		Me._Nome_colgpd_J = Nothing
         End Sub
 
         ''' <summary>

@@ -2158,6 +2158,21 @@ Public MustInherit Class _ConfigPadraoEmail
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cpe_J = Nothing
+            _AssuntoPadrao_cpe_J = Nothing
+            _CorpoEmailPadrao_cpe_J = Nothing
+            _UsrAlt_cpe_J = Nothing
+            _UsrCad_cpe_J = Nothing
+            _Empresa_cpe_J = Nothing
+            _Obra_cpe_J = Nothing
+            _Principal_cpe_J = Nothing
+            _TipoEmail_cpe_J = Nothing
+            _Descr_cpe_J = Nothing
+            _DataCad_cpe_J = Nothing
+            _DataAlt_cpe_J = Nothing
+            _EmailRemetenteCorp_cpe_J = Nothing
+            _EmailCco_cpe_J = Nothing
+            _EmailCc_cpe_J = Nothing
         End Sub
     
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

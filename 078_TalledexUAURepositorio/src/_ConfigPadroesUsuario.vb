@@ -736,6 +736,11 @@ Public MustInherit Class _ConfigPadroesUsuario
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Id_cfg_J = Nothing
+            _LoginUsr_cfg_J = Nothing
+            _UserControl_cfg_J = Nothing
+            _FlagPadrao_cfg_J = Nothing
+            _Valor_cfg_J = Nothing
 
         End Sub
 

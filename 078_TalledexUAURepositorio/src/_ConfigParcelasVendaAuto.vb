@@ -926,6 +926,13 @@ Public MustInherit Class _ConfigParcelasVendaAuto
 
 		Protected Sub ClearJoinConditions()
     		Me._joinparameter.JoinConditions.Clear()
+    		Me._Num_cpva_J = Nothing
+    		Me._NumMva_cpva_J = Nothing
+    		Me._Tipo_cpva_J = Nothing
+    		Me._NovaDataVencimento_cpva_J = Nothing
+    		Me._Empresa_cpva_J = Nothing
+    		Me._Obra_cpva_J = Nothing
+    		Me._NumObe_cpva_J = Nothing
 		End Sub
 
     	''' <summary>

@@ -2119,6 +2119,19 @@ Public MustInherit Class _ConfigPlanGruposDeObra
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodGrpObra_cvgo_J = Nothing
+			_TipoPlanejamentoVerba_cvgo_J = Nothing
+			_TipoPlanejamentoFisico_cvgo_J = Nothing
+			_TestarCategInsumos_cvgo_J = Nothing
+			_DiaUtilGantt_cvgo_J = Nothing
+			_ValidarCustoGestao_cvgo_J = Nothing
+			_ControlarEstornoPlan_cvgo_J = Nothing
+			_NaoControlarSolicitacaoAprovPlan_cvgo_J = Nothing
+			_ApropriarCustoAutomatico_cvgo_J = Nothing
+			_ApropriarCustoPorPgto_cvgo_J = Nothing
+			_ApontarSIAplicacaoMaterial_cvgo_J = Nothing
+			_ControlarLimite_cvgo_J = Nothing
+			_ConsumirSaldoListaFatDireto_cvgo_J = Nothing
     	End Sub
 
 		''' <summary>

@@ -1006,6 +1006,12 @@ Public MustInherit Class _ConfigPrimeiroJurosManutenVendaAuto
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_cjmv_J = Nothing
+			_NumMva_cjmv_J = Nothing
+			_Empresa_cjmv_J = Nothing
+			_Obra_cjmv_J = Nothing
+			_NumObe_cjmv_J = Nothing
+			_NovaDataPrimeiroJuros_cjmv_J = Nothing
 		End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

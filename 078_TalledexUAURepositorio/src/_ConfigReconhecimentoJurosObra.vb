@@ -1368,6 +1368,18 @@ Public MustInherit Class _ConfigReconhecimentoJurosObra
 
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_EmpresaOrigem_crjo_J = Nothing
+				_NumBanco_crjo_J = Nothing
+				_Conta_crjo_J = Nothing
+				_EmpresaVendaDestino_crjo_J = Nothing
+				_ObraVendaDestino_crjo_J = Nothing
+				_NumMvenMvObr_crjo_J = Nothing
+				_NumPcb_crjo_J = Nothing
+				_NumProd_crjo_J = Nothing
+				_CodPesVendedor_crjo_J = Nothing
+				_UsrCad_crjo_J = Nothing
+				_DataCad_crjo_J = Nothing
+				_UtilizarEmpresaObraVendaPrincipal_crjo_J = Nothing
 			End Sub
 
 

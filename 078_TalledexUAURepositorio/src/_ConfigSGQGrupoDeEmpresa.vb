@@ -346,6 +346,11 @@ Public MustInherit Class _ConfigSGQGrupoDeEmpresa
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodGrpEmp_csep_J = Nothing
+            _GerarComentAltPessoa_csep_J = Nothing
+            _FVS_csep_J = Nothing
+            _FVM_csep_J = Nothing
+            _AvaliacaoFornecedor_csep_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

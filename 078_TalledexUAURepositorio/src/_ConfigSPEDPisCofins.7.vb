@@ -587,6 +587,45 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
 		''' </summary>
 		Protected Sub ClearJoinConditions()    	          
 		      Me._joinparameter.JoinConditions.Clear()
+		      Me._Num_cspc_J = Nothing
+		      Me._Descricao_cspc_J = Nothing
+		      Me._EmpresaEscr_cspc_J = Nothing
+		      Me._Tributacao_cspc_J = Nothing
+		      Me._Escrituracao_cspc_J = Nothing
+		      Me._BuscarReceita_cspc_J = Nothing
+		      Me._AtividadePreponderante_cspc_J = Nothing
+		      Me._IncidenciaTributaria_cspc_J = Nothing
+		      Me._IndicadorSituacao_cspc_J = Nothing
+		      Me._ApropriacaoCreditos_cspc_J = Nothing
+		      Me._NaturezaJuridica_cspc_J = Nothing
+		      Me._TipoContribuicao_cspc_J = Nothing
+		      Me._PossuiParceiro_cspc_J = Nothing
+		      Me._ParticipaReceita_cspc_J = Nothing
+		      Me._ParticipaDespesa_cspc_J = Nothing
+		      Me._PorcParceria_cspc_J = Nothing
+		      Me._GerarReceitaFutura_cspc_J = Nothing
+		      Me._ApuracaoReceitaBruta_cspc_J = Nothing
+		      Me._CodigoReceita_cspc_J = Nothing
+		      Me._AtivoInat_cspc_J = Nothing
+		      Me._DataCad_cspc_J = Nothing
+		      Me._UsrCad_cspc_J = Nothing
+		      Me._Anexos_cspc_J = Nothing
+		      Me._PeriodoApuracao_cspc_J = Nothing
+		      Me._PercentualCisao_cspc_J = Nothing
+		      Me._DataSituacaoEspecial_cspc_J = Nothing
+		      Me._EstimativaLucroRealAnual_cspc_J = Nothing
+		      Me._PorcAliqIRPJ_cspc_J = Nothing
+		      Me._PorcAliqCSLL_cspc_J = Nothing
+		      Me._ValLimiteAdicIRPJ_cspc_J = Nothing
+		      Me._PorcAliqAdicIRPJ_cspc_J = Nothing
+		      Me._CodigoCmf_cspc_J = Nothing
+		      Me._Padrao_cspc_J = Nothing
+		      Me._CapIRRFRetido_cspc_J = Nothing
+		      Me._CapIRPJTotal_cspc_J = Nothing
+		      Me._CapIRPJCredito_cspc_J = Nothing
+		      Me._CapCSLLRetida_cspc_J = Nothing
+		      Me._CapCSLLTotal_cspc_J = Nothing
+		      Me._CapCSLLCredito_cspc_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -569,6 +569,9 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroPresumido
 		End Sub
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCspc_cspca_J = Nothing
+			_ValorSaldoCredorIRPJ_cspca_J = Nothing
+			_ValorSaldoCredorCSLL_cspca_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition
 			Dim JoinC As JoinCondition

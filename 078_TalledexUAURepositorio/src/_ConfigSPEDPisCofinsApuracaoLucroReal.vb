@@ -2225,9 +2225,25 @@ Public MustInherit Class _ConfigSPEDPisCofinsApuracaoLucroReal
 		End Sub
 		
 		Protected Sub ClearJoinConditions()
-			' Clears the stored conditions, but the conditions cached in this JoinClause's
-			' fields are kept.
+			' Clears the stored conditions and sets the conditions cached in this
+			' JoinClause's fields back to Nothing.
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCspc_cspca_J = Nothing
+			Me._CodigoDemResultadoDRE_cspca_J = Nothing
+			Me._CodigoDemAdicoesIRPJ_cspca_J = Nothing
+			Me._ParteDemAdicoesIRPJ_cspca_J = Nothing
+			Me._CodigoDemExclusoesIRPJ_cspca_J = Nothing
+			Me._ParteDemExclusoesIRPJ_cspca_J = Nothing
+			Me._CodigoDemAdicoesCSLL_cspca_J = Nothing
+			Me._ParteDemAdicoesCSLL_cspca_J = Nothing
+			Me._CodigoDemExclusoesCSLL_cspca_J = Nothing
+			Me._ParteDemExclusoesCSLL_cspca_J = Nothing
+			Me._CodigoDemCreditoIRRF_cspca_J = Nothing
+			Me._ParteDemCreditoIRRF_cspca_J = Nothing
+			Me._CodigoDemCreditoCSLL_cspca_J = Nothing
+			Me._ParteDemCreditoCSLL_cspca_J = Nothing
+			Me._ValorInicialPrejuizo_cspca_J = Nothing
+			Me._PorcUtiliizacaoPrejuizoAcumulado_cspca_J = Nothing
 		End Sub
 			
 		''' <summary>

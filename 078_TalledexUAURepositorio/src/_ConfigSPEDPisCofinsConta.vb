@@ -1257,6 +1257,14 @@ Public MustInherit Class _ConfigSPEDPisCofinsConta
         Protected Sub ClearJoinConditions()
             ' Being Protected, only derived classes can drop every join condition at once.
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCspc_cspcc_J = Nothing
+            Me._CAP_cspcc_J = Nothing
+            Me._AnoPlc_cspcc_J = Nothing
+            Me._NumMscPlc_cspcc_J = Nothing
+            Me._ContaRecOperacional_cspcc_J = Nothing
+            Me._ContaRecFinanceira_cspcc_J = Nothing
+            Me._DataCad_cspcc_J = Nothing
+            Me._UsrCad_cspcc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

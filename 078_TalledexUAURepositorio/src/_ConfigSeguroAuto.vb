@@ -1035,6 +1035,19 @@ Public MustInherit Class _ConfigSeguroAuto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_csa_J = Nothing
+			Me._RefDataGeracaoMes_csa_J = Nothing
+			Me._RefDataCalcDia_csa_J = Nothing
+			Me._RefDataCalcMes_csa_J = Nothing
+			Me._Competencia_csa_J = Nothing
+			Me._TipoVenc_csa_J = Nothing
+			Me._PeriodoInadipIni_csa_J = Nothing
+			Me._UsrCad_csa_J = Nothing
+			Me._DataCad_csa_J = Nothing
+			Me._PeriodoInadipFim_csa_J = Nothing
+			Me._TipoFiltroInadip_csa_J = Nothing
+			Me._DiaExecProUau_csa_J = Nothing
+			Me._BuscarVendaQuitada_csa_J = Nothing
 		End Sub
 
         ''' <summary>

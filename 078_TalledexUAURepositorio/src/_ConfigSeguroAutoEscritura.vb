@@ -907,6 +907,10 @@ End Class
 			
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()		
+				_NumCsa_csae_J = Nothing
+				_CodigoEscritura_csae_J = Nothing
+				_UsrCad_csae_J = Nothing
+				_DataCad_csae_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -557,6 +557,11 @@ Public MustInherit Class _ConfigSeguroAutoObra
         End Sub
         protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_csao_J = Nothing
+            Me._Obra_csao_J = Nothing
+            Me._NumCsa_csao_J = Nothing
+            Me._UsrCad_csao_J = Nothing
+            Me._DataCad_csao_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -866,6 +866,10 @@ Public MustInherit Class _ConfigSeguroAutoParc
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCsa_csap_J = Nothing
+            Me._TipoPar_csap_J = Nothing
+            Me._UsrCad_csap_J = Nothing
+            Me._DataCad_csap_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As ConfigSeguroAutoParc.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1573,6 +1573,22 @@ End Sub
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodGrpEmp_csge_J = Nothing
+			_ApropriaSIFrete_csge_J = Nothing
+			_ProjecaoRequisicaoCompra_csge_J = Nothing
+			_ImprimirEspecMapa_csge_J = Nothing
+			_ImprimirEspecOrdemCompra_csge_J = Nothing
+			_ImprimirEspecPedidoCompra_csge_J = Nothing
+			_ImprimirEmailUsuarioOC_csge_J = Nothing
+			_EmailSuprimentos_csge_J = Nothing
+			_TituloPedido_csge_J = Nothing
+			_TituloOrdemCompra_csge_J = Nothing
+			_TituloMapaCotacao_csge_J = Nothing
+			_TituloOrdemServico_csge_J = Nothing
+			_ObsOrdemCompraEmpresa_csge_J = Nothing
+			_ObsOrdemCompraFornec_csge_J = Nothing
+			_ObsOrdemServicoEmpresa_csge_J = Nothing
+			_ObsOrdemServiceFornec_csge_J = Nothing
 		End Sub
 
 		''' <summary>

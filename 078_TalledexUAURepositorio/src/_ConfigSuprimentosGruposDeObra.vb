@@ -1971,6 +1971,21 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodGrpObra_csgo_J = Nothing
+			_TipoOrdemCompra_csgo_J = Nothing
+			_EnderecoEntrega_csgo_J = Nothing
+			_EnderecoFaturamento_csgo_J = Nothing
+			_CodEmpPag_csgo_J = Nothing
+			_CodEmpFat_csgo_J = Nothing
+			_ObservacaoFornecedor_csgo_J = Nothing
+			_PorcTolEntrega_csgo_J = Nothing
+			_PorcTolEntregaPreco_csgo_J = Nothing
+			_PorcTolEntregaPrecoReducao_csgo_J = Nothing
+			_InformarLocInsumo_csgo_J = Nothing
+			_InformarPersonalizacao_csgo_J = Nothing
+			_InformarRespRetirada_csgo_J = Nothing
+			_RecalcularDataEntrega_csgo_J = Nothing
+			_HabilitarFollowUP_csgo_J = Nothing
 		End Sub
 
 		''' <summary>

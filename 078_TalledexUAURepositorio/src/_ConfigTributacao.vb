@@ -1156,6 +1156,14 @@ Public MustInherit Class _ConfigTributacao
         
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodTipoTrib_ctrib_J = Nothing
+            Me._Descricao_ctrib_J = Nothing
+            Me._AliqBaseCSLL_ctrib_J = Nothing
+            Me._AliqBaseIR_ctrib_J = Nothing
+            Me._LimiteExcedenteIR_ctrib_J = Nothing
+            Me._AliqExcedenteIR_ctrib_J = Nothing
+            Me._UsrAlt_ctrib_J = Nothing
+            Me._DataAlt_ctrib_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause _

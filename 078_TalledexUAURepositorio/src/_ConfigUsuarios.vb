@@ -278,6 +278,9 @@ Public class JoinClause
 #Region "Join Conditions"
    Protected Sub ClearJoinConditions()
        Me._joinparameter.JoinConditions.Clear()
+       Me._Usuario_cfg_J = Nothing
+       Me._Configuracao_cfg_J = Nothing
+       Me._Valor_cfg_J = Nothing
    End Sub
 
 Public Function AddJoinCondition(Byval FromJoinClause as JoinClause, byVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -489,6 +489,40 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodGrpEmp_cvge_J = Nothing
+			Me._ReservarComProposta_cvge_J = Nothing
+			Me._ConfirmarReservaAluguelComTaxa_cvge_J = Nothing
+			Me._UmaPropostaPorUnidade_cvge_J = Nothing
+			Me._VendaEstruturaComissao_cvge_J = Nothing
+			Me._AlterarComissaoDuranteLanc_cvge_J = Nothing
+			Me._ReceberParcialParcelaOrigem_cvge_J = Nothing
+			Me._MntParcelaEmBanco_cvge_J = Nothing
+			Me._NaoReenviarParcelasEmBanco_cvge_J = Nothing
+			Me._DiasExpiracaoBoletoProposta_cvge_J = Nothing
+			Me._NaoMostarParcelaEmBanco_cvge_J = Nothing
+			Me._EditarDescontoBoletoAvulso_cvge_J = Nothing
+			Me._BoletoSomenteComIdxLancado_cvge_J = Nothing
+			Me._ExcluirBoletoAoGerarNovo_cvge_J = Nothing
+			Me._DiasExpiracaoBoletoVenda_cvge_J = Nothing
+			Me._TaxaDeBoleto_cvge_J = Nothing
+			Me._MesAposCorrecaoResiduo_cvge_J = Nothing
+			Me._StatusPersonCancelaVenda_cvge_J = Nothing
+			Me._OcultarPrecoExtrato_cvge_J = Nothing
+			Me._OcultarTotalExtrato_cvge_J = Nothing
+			Me._OcultarContratoExtrato_cvge_J = Nothing
+			Me._FreqPadraoVendaRapida_cvge_J = Nothing
+			Me._MesesAlterarRespTributos_cvge_J = Nothing
+			Me._AlcadaAprovRenegociacao_cvge_J = Nothing
+			Me._NumeroParcelaManutencao_cvge_J = Nothing
+			Me._NaoUtilizarAprovacaoMntVendas_cvge_J = Nothing
+			Me._PermitirBoletoRenegociadoWeb_cvge_J = Nothing
+			Me._DescMoraAlteracaoVencBol_cvge_J = Nothing
+			Me._PorcentDescMulta_cvge_J = Nothing
+			Me._PorcentDescJuros_cvge_J = Nothing
+			Me._DiasParaDescAposVencimento_cvge_J = Nothing
+			Me._DiasCarenciaDescBoletoAvulso_cvge_J = Nothing
+			Me._ControlarDiasCarenciaDesconto_cvge_J = Nothing
+			Me._NumCampanhaDesconto_cvge_J = Nothing
 		End Sub
 
         ''' <summary>

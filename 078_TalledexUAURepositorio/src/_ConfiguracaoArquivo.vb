@@ -685,6 +685,18 @@ Public MustInherit Class _ConfiguracaoArquivo
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Id_cfga_J = Nothing
+            _Descricao_cfga_J = Nothing
+            _TipoEstrutura_cfga_J = Nothing
+            _TipoArquivo_cfga_J = Nothing
+            _UtilizaControle_cfga_J = Nothing
+            _Valor_cfga_J = Nothing
+            _DataCad_cfga_J = Nothing
+            _UsrCad_cfga_J = Nothing
+            _DataAlt_cfga_J = Nothing
+            _UsrAlt_cfga_J = Nothing
+            _Banco_cfga_J = Nothing
+            _Ativo_cfga_J = Nothing
         End Sub
 
         ''' <summary>

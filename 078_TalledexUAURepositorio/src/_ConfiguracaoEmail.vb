@@ -817,6 +817,13 @@ Public MustInherit Class _ConfiguracaoEmail
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._ServidorSmtp_ConfEm_J = Nothing
+            Me._PortaSMTP_ConfEm_J = Nothing
+            Me._IPProxy_ConfEm_J = Nothing
+            Me._PortaProxy_ConfEm_J = Nothing
+            Me._UsrAlt_ConfEm_J = Nothing
+            Me._DataAlt_ConfEm_J = Nothing
+            Me._UsarSSL_confEm_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) as JoinCondition

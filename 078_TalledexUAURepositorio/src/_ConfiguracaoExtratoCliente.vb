@@ -789,6 +789,9 @@ Public MustInherit Class _ConfiguracaoExtratoCliente
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Campo_cec_J = Nothing
+            Me._Valor_cec_J = Nothing
+            Me._TipoVisao_cec_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

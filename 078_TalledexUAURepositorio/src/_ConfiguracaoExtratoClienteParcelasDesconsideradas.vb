@@ -698,6 +698,8 @@ Public MustInherit Class _ConfiguracaoExtratoClienteParcelasDesconsideradas
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._TipoPar_cecp_J = Nothing
+            Me._TipoVisao_cecp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

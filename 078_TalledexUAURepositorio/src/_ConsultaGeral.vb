@@ -1553,6 +1553,15 @@ Public MustInherit Class _ConsultaGeral
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_cgr_J = Nothing
+            Me._ClausulaSql_cgr_J = Nothing
+            Me._Descr_cgr_J = Nothing
+            Me._IntExt_cgr_J = Nothing
+            Me._UsrCad_cgr_J = Nothing
+            Me._DataCad_cgr_J = Nothing
+            Me._CodPastaGer_cgr_J = Nothing
+            Me._IntExtPastaGer_cgr_J = Nothing
+            Me._AtInat_cgr_J = Nothing
 
         End Sub
 

@@ -786,6 +786,22 @@ Public MustInherit Class _ContaTributoParcela
 		Protected Sub ClearJoinConditions()
 
 			Me._joinparameter.JoinConditions.Clear()
+			Me._TipoCt_ctp_J = Nothing
+			Me._NumCt_ctp_J = Nothing
+			Me._AnoExercicio_ctp_J = Nothing
+			Me._Parcela_ctp_J = Nothing
+			Me._Vencimento_ctp_J = Nothing
+			Me._Valor_ctp_J = Nothing
+			Me._Situacao_ctp_J = Nothing
+			Me._TotalParc_ctp_J = Nothing
+			Me._UsrCad_ctp_J = Nothing
+			Me._DataCad_ctp_J = Nothing
+			Me._Responsavel_ctp_J = Nothing
+			Me._GerarProc_ctp_J = Nothing
+			Me._Pagador_ctp_J = Nothing
+			Me._EmpresaProc_ctp_J = Nothing
+			Me._ObraProc_ctp_J = Nothing
+			Me._NumProc_ctp_J = Nothing
 
 		End Sub
 

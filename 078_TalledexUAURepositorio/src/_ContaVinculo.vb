@@ -1302,6 +1302,16 @@ Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_cv_J = Nothing
+            Me._Empresa_cv_J = Nothing
+            Me._Banco_cv_J = Nothing
+            Me._Conta_cv_J = Nothing
+            Me._NovaConta_cv_J = Nothing
+            Me._Status_cv_J = Nothing
+            Me._UsrCad_cv_J = Nothing
+            Me._DataCad_cv_J = Nothing
+            Me._UsrExc_cv_J = Nothing
+            Me._DataExc_cv_J = Nothing
         End Sub
 
         ''' <summary>

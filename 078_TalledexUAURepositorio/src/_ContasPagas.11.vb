@@ -384,6 +384,71 @@ Partial Public MustInherit Class _ContasPagas
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_NumProc_Pag_J = Nothing
+			_Empresa_pag_J = Nothing
+			_NumParc_Pag_J = Nothing
+			_ObraProc_Pag_J = Nothing
+			_BancoProc_Pag_J = Nothing
+			_NumChq_Pag_J = Nothing
+			_Cap_Pag_J = Nothing
+			_CodForn_Pag_J = Nothing
+			_Conta_Pag_J = Nothing
+			_User_Pag_J = Nothing
+			_DataProc_Pag_J = Nothing
+			_TipoProc_Pag_J = Nothing
+			_DataEmissao_Pag_J = Nothing
+			_ValorProc_Pag_J = Nothing
+			_ProvisaoProc_Pag_J = Nothing
+			_DocFiscal_Pag_J = Nothing
+			_Status_Pag_J = Nothing
+			_PrioProc_Pag_J = Nothing
+			_UsrConfDt_Pag_J = Nothing
+			_UsrConfVl_Pag_J = Nothing
+			_UsrConfQdade_Pag_J = Nothing
+			_ConfProc_Pag_J = Nothing
+			_TipoChq_Pag_J = Nothing
+			_ChqNome_Pag_J = Nothing
+			_AcrescParc_Pag_J = Nothing
+			_DescParc_Pag_J = Nothing
+			_IntExt_Pag_J = Nothing
+			_ObrFiscal_Pag_J = Nothing
+			_DataConfDt_Pag_J = Nothing
+			_DataConfVl_Pag_J = Nothing
+			_DataConfQdade_Pag_J = Nothing
+			_ObsPag_Pag_J = Nothing
+			_ObsEntreg_Pag_J = Nothing
+			_DtDocFisc_Pag_J = Nothing
+			_NumFiscal_Pag_J = Nothing
+			_NumCot_Pag_J = Nothing
+			_EndEntr_Pag_J = Nothing
+			_Endpag_Pag_J = Nothing
+			_CodMed_Pag_J = Nothing
+			_Contrato_Pag_J = Nothing
+			_EmpPaga_Pag_J = Nothing
+			_EmpFatura_Pag_J = Nothing
+			_OrdemCompra_Pag_J = Nothing
+			_CategProc_Pag_J = Nothing
+			_HistLanc_Pag_J = Nothing
+			_CategMovFin_Pag_J = Nothing
+			_Anexos_pag_J = Nothing
+			_NumEnt_Pag_J = Nothing
+			_DataVencParc_Pag_J = Nothing
+			_HistLancPago_Pag_J = Nothing
+			_AutenticaPgtoElet_Pag_J = Nothing
+			_TipoPagParc_pag_J = Nothing
+			_StatusBoleto_pag_J = Nothing
+			_CodigoBarra_pag_J = Nothing
+			_NossoNumero_pag_J = Nothing
+			_DataPag_pag_J = Nothing
+			_ConvenioConta_pag_J = Nothing
+			_DataAprovEmissao_pag_J = Nothing
+			_UsrAprovEmissao_pag_J = Nothing
+			_DataInicioCorrecao_Pag_J = Nothing
+			_IndiceReajuste_pag_J = Nothing
+			_EnviadoComoRiscoSacado_pag_J = Nothing
+			_CodPesNovoBeneficiario_pag_J = Nothing
+			_PixCopiaCola_pag_J = Nothing
+			_PixTxid_pag_J = Nothing
 		End Sub
 		
 		''' <summary>
@@ -738,7 +803,8 @@ Partial Public MustInherit Class _ContasPagas
 
 		''' <summary>
 		''' One cache field per column. A property reads and writes only the field named after its
-		''' column, so adding a column needs a field, a reset in the constructor and a property.
+		''' column, so adding a column needs a field, a reset in the constructor and in
+		''' ClearJoinConditions, and a property.
 		''' </summary>
 		Private _NumProc_Pag_J As JoinCondition
 

@@ -226,6 +226,76 @@ Partial Public MustInherit Class _ContasReceberHist
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumVhist_prc_J = Nothing
+			Me._NumParc_Prc_J = Nothing
+			Me._Tipo_Prc_J = Nothing
+			Me._NumParcGer_Prc_J = Nothing
+			Me._Empresa_prc_J = Nothing
+			Me._Obra_Prc_J = Nothing
+			Me._NumVend_prc_J = Nothing
+			Me._Data_Prc_J = Nothing
+			Me._Valor_Prc_J = Nothing
+			Me._Status_Prc_J = Nothing
+			Me._EmBanco_Prc_J = Nothing
+			Me._Origem_Prc_J = Nothing
+			Me._Cliente_Prc_J = Nothing
+			Me._DataPror_Prc_J = Nothing
+			Me._JurosParc_Prc_J = Nothing
+			Me._ComoParc_Prc_J = Nothing
+			Me._IdxReaj_Prc_J = Nothing
+			Me._AmortParc_Prc_J = Nothing
+			Me._BegEndParc_Prc_J = Nothing
+			Me._DtIdxParc_Prc_J = Nothing
+			Me._DtJurParc_Prc_J = Nothing
+			Me._Cap_Prc_J = Nothing
+			Me._TotParc_Prc_J = Nothing
+			Me._DtParc_Prc_J = Nothing
+			Me._ValorResiduo_Prc_J = Nothing
+			Me._GrupoIdx_Prc_J = Nothing
+			Me._GrupoParc_Prc_J = Nothing
+			Me._StatusCbr_Prc_J = Nothing
+			Me._CapCorrecaoAtr_Prc_J = Nothing
+			Me._CapJuros_Prc_J = Nothing
+			Me._CapCorrecao_Prc_J = Nothing
+			Me._CapMulta_Prc_J = Nothing
+			Me._CapJurosAtr_Prc_J = Nothing
+			Me._CapAcrescimo_Prc_J = Nothing
+			Me._CapDesconto_Prc_J = Nothing
+			Me._Anexos_Prc_J = Nothing
+			Me._CapDescontoAntec_Prc_J = Nothing
+			Me._CapTaxaBol_prc_J = Nothing
+			Me._ValorTaxaBol_prc_J = Nothing
+			Me._NumCtp_prc_J = Nothing
+			Me._OrigemCusta_prc_J = Nothing
+			Me._CobrarMulta_prc_J = Nothing
+			Me._CobrarJurosAtr_prc_J = Nothing
+			Me._CobrarTxAdm_prc_J = Nothing
+			Me._CobrarImposto_prc_J = Nothing
+			Me._CobrarCorrecao_prc_J = Nothing
+			Me._CobrarCPMF_prc_J = Nothing
+			Me._RepassarLocador_prc_J = Nothing
+			Me._ValDescontoCusta_prc_J = Nothing
+			Me._CapDescontoCusta_prc_J = Nothing
+			Me._ValDescontoImposto_prc_J = Nothing
+			Me._TotParcGrupo_prc_J = Nothing
+			Me._DataCad_Prc_J = Nothing
+			Me._DtJurosComJuros_Prc_J = Nothing
+			Me._Obs_Prc_J = Nothing
+			Me._DataIniPeriodoAluguel_prc_J = Nothing
+			Me._CapRepasse_Prc_J = Nothing
+			Me._NumeroBanco_prc_J = Nothing
+			Me._ContaBanco_prc_J = Nothing
+			Me._NumPcb_prc_J = Nothing
+			Me._DataSegJuros_prc_J = Nothing
+			Me._PorcSegJuros_prc_J = Nothing
+			Me._CarenciaAtraso_prc_J = Nothing
+			Me._CarenciaAtrasoCorrecao_prc_J = Nothing
+			Me._CobrarJurosProRata_prc_J = Nothing
+			Me._TipoSeguro_prc_J = Nothing
+			Me._CobrarJurosProRataPrimeiroMes_prc_J = Nothing
+			Me._CapDescontoCondicional_prc_J = Nothing
+			Me._Renegociada_prc_J = Nothing
+			Me._NumMdrPreferencial_prc_J = Nothing
 		End Sub		
 
         ''' <summary>

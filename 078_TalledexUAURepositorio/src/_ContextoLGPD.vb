@@ -467,6 +467,10 @@ Public MustInherit Class _ContextoLGPD
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_clgpd_J = Nothing
+            Me._Descricao_clgpd_J = Nothing
+            Me._Resumo_clgpd_J = Nothing
+            Me._CodColgpd_clgpd_J = Nothing
         End Sub
 
         ''' <summary>

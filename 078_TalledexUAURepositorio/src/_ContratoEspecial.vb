@@ -940,6 +940,13 @@ Public MustInherit Class _ContratoEspecial
 		Protected Sub ClearJoinConditions()        
 		
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ce_J = Nothing
+			_Descricao_ce_J = Nothing
+			_DataRegistro_ce_J = Nothing
+			_DataTermino_ce_J = Nothing
+			_DataCad_ce_J = Nothing
+			_UsrCad_ce_J = Nothing
+			_NumContrato_ce_J = Nothing
 			
         End Sub	
 		

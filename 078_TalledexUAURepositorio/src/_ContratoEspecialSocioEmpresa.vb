@@ -1166,6 +1166,18 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._EmpresaCe_cese_J = Nothing
+            Me._EmpresaSocia_cese_J = Nothing
+            Me._DataCad_cese_J = Nothing
+            Me._UsrCad_cese_J = Nothing
+            Me._NumContrato_ce_J = Nothing
+            Me._ObraInsumo_cese_J = Nothing
+            Me._ItemProcesso_cese_J = Nothing
+            Me._InsumoPlanejado_cese_J = Nothing
+            Me._Produto_cese_J = Nothing
+            Me._Contrato_cese_J = Nothing
+            Me._Item_cese_J = Nothing
+            Me._Comp_cese_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

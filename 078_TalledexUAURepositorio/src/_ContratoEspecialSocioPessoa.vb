@@ -1416,6 +1416,18 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_CodPes_cesp_J = Nothing
+		_Empresa_cesp_J = Nothing
+		_UsrCad_cesp_J = Nothing
+		_DataCad_cesp_J = Nothing
+		_NumContrato_ce_J = Nothing
+		_ObraInsumo_cesp_J = Nothing
+		_ItemProcesso_cesp_J = Nothing
+		_InsumoPlanejado_cesp_J = Nothing
+		_Produto_cesp_J = Nothing
+		_Contrato_cesp_J = Nothing
+		_Item_cesp_J = Nothing
+		_Comp_cesp_J = Nothing
 	End Sub
 
 	''' <summary>

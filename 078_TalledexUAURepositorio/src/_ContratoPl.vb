@@ -800,6 +800,16 @@ Public MustInherit Class _ContratoPl
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_ContPl_J = Nothing
+            Me._CodCont_ContPl_J = Nothing
+            Me._Obra_ContPl_J = Nothing
+            Me._Ins_ContPl_J = Nothing
+            Me._Serv_ContPl_J = Nothing
+            Me._Item_ContPl_J = Nothing
+            Me._Produto_ContPl_J = Nothing
+            Me._Contrato_ContPl_J = Nothing
+            Me._ValorVinc_ContPl_J = Nothing
+            Me._ValorAprov_ContPl_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

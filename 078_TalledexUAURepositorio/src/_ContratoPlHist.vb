@@ -1632,6 +1632,17 @@ Public MustInherit Class _ContratoPlHist
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _EmpresaContHist_ContPlHist_J = Nothing
+            _CodContHist_ContPlHist_J = Nothing
+            _NumContHist_ContPlHist_J = Nothing
+            _Obra_ContPlHist_J = Nothing
+            _Contrato_ContPlHist_J = Nothing
+            _Produto_ContPlHist_J = Nothing
+            _Item_ContPlHist_J = Nothing
+            _Serv_ContPlHist_J = Nothing
+            _Ins_ContPlHist_J = Nothing
+            _ValorVinc_ContPlHist_J = Nothing
+            _ValorAprov_ContPlHist_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

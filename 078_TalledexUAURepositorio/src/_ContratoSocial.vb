@@ -876,6 +876,14 @@ Public MustInherit Class _ContratoSocial
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Anexos_cs_J = Nothing
+            _Empresa_cs_J = Nothing
+            _Descricao_cs_J = Nothing
+            _DataRegistro_cs_J = Nothing
+            _ValTotalContrato_cs_J = Nothing
+            _UsrCad_cs_J = Nothing
+            _DataCad_cs_J = Nothing
+            _AlteracaoContratual_cs_J = Nothing
         End Sub
 
 		Public Sub New(ByVal JParameter As JoinParameter)

@@ -1171,6 +1171,14 @@ Public MustInherit Class _ContratoSocialHistorico
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumHist_csh_J = Nothing
+            _Empresa_csh_J = Nothing
+            _Descricao_csh_J = Nothing
+            _AlteracaoContratual_csh_J = Nothing
+            _DataRegistro_csh_J = Nothing
+            _ValTotalContrato_csh_J = Nothing
+            _UsrCad_csh_J = Nothing
+            _DataCad_csh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

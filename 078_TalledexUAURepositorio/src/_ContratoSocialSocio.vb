@@ -1458,11 +1458,25 @@ Public MustInherit Class _ContratoSocialSocio
 
         ''' <summary>
         ''' Removes every condition of this join, including those added through
-        ''' AddJoinCondition. The cached column properties of this JoinClause still hold the
-        ''' conditions removed here.
+        ''' AddJoinCondition. The cached column properties of this JoinClause are set back
+        ''' to Nothing as well.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            m_CodPes_css = Nothing
+            m_PorcCota_css = Nothing
+            m_ValCota_css = Nothing
+            m_Empresa_css = Nothing
+            m_PorcCotaVotante_css = Nothing
+            m_CodPesRepLegal_css = Nothing
+            m_QualificacaoPesSped_css = Nothing
+            m_ObraInsumo_css = Nothing
+            m_ItemProcesso_css = Nothing
+            m_InsumoPlanejado_css = Nothing
+            m_Produto_css = Nothing
+            m_Contrato_css = Nothing
+            m_Item_css = Nothing
+            m_Comp_css = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -1488,7 +1502,7 @@ Public MustInherit Class _ContratoSocialSocio
 
         ''' <summary>
         ''' Cached after the first read, so the TearOff lookup runs once per JoinClause
-        ''' instance.
+        ''' instance and again after each ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property CodPes_css() As JoinCondition
             Get

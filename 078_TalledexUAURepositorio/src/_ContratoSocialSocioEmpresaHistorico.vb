@@ -2071,6 +2071,25 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_csseh_J = Nothing
+            _EmpresaSocia_csseh_J = Nothing
+            _NumHist_csseh_J = Nothing
+            _PorcCota_csseh_J = Nothing
+            _ValCota_csseh_J = Nothing
+            _VinculoSocietario_csseh_J = Nothing
+            _Cap_csseh_J = Nothing
+            _PorcCotaVotante_csseh_J = Nothing
+            _TipoRelacionamentoSocietario_csseh_J = Nothing
+            _Obra_csseh_J = Nothing
+            _CodPesRepLegal_csseh_J = Nothing
+            _QualificacaoPesSped_csseh_J = Nothing
+            _ObraInsumo_csseh_J = Nothing
+            _ItemProcesso_csseh_J = Nothing
+            _InsumoPlanejado_csseh_J = Nothing
+            _Produto_csseh_J = Nothing
+            _Contrato_csseh_J = Nothing
+            _Item_csseh_J = Nothing
+            _Comp_csseh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -2542,8 +2561,8 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
         End Property
 
         ''' <summary>
-        ''' All the cached join conditions start out empty, and this class has no reset method.
-        ''' They last as long as this JoinClause object.
+        ''' All the cached join conditions start out empty, and ClearJoinConditions sets them
+        ''' back to Nothing. Otherwise they last as long as this JoinClause object.
         ''' </summary>
         Dim _Empresa_csseh_J As JoinCondition = Nothing
         Dim _EmpresaSocia_csseh_J As JoinCondition = Nothing

@@ -1911,6 +1911,21 @@ End Sub
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumHist_cssh_J = Nothing
+			_CodPes_cssh_J = Nothing
+			_PorcCota_cssh_J = Nothing
+			_ValCota_cssh_J = Nothing
+			_Empresa_cssh_J = Nothing
+			_PorcCotaVotante_cssh_J = Nothing
+			_CodPesRepLegal_cssh_J = Nothing
+			_QualificacaoPesSped_cssh_J = Nothing
+			_ObraInsumo_cssh_J = Nothing
+			_ItemProcesso_cssh_J = Nothing
+			_InsumoPlanejado_cssh_J = Nothing
+			_Produto_cssh_J = Nothing
+			_Contrato_cssh_J = Nothing
+			_Item_cssh_J = Nothing
+			_Comp_cssh_J = Nothing
 		End Sub
 
 		''' <summary>

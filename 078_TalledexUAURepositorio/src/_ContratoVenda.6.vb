@@ -545,12 +545,53 @@ Partial Public MustInherit Class _ContratoVenda
         End Sub
 
         ''' <summary>
-        ''' Only the JoinParameter's condition dictionary is emptied. The per-column JoinCondition
-        ''' fields of this class keep whatever they already hold, and the TearOff instance is kept
-        ''' as well.
+        ''' The JoinParameter's condition dictionary is emptied and the per-column JoinCondition
+        ''' fields of this class are set back to Nothing. The TearOff instance is kept.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_conv_J = Nothing
+            _Obra_conv_J = Nothing
+            _NumContrato_conv_J = Nothing
+            _UsrCad_conv_J = Nothing
+            _CodCli_conv_J = Nothing
+            _DataCad_conv_J = Nothing
+            _DataInicio_conv_J = Nothing
+            _DataFim_conv_J = Nothing
+            _CodTipoCon_conv_J = Nothing
+            _CodTipoEst_conv_J = Nothing
+            _Anexos_conv_J = Nothing
+            _Status_conv_J = Nothing
+            _Objeto_conv_J = Nothing
+            _Obs_conv_J = Nothing
+            _EnderEntrega_conv_J = Nothing
+            _SetorEntrega_conv_J = Nothing
+            _CidadeEntrega_conv_J = Nothing
+            _UfEntrega_conv_J = Nothing
+            _CepEntrega_conv_J = Nothing
+            _ReferEntrega_conv_J = Nothing
+            _Situacao_conv_J = Nothing
+            _DataAssinatura_conv_J = Nothing
+            _DataVencimento_conv_J = Nothing
+            _DataIniObra_conv_J = Nothing
+            _DataPrestConta_conv_J = Nothing
+            _PrazoProrrog_conv_J = Nothing
+            _NumCm_conv_J = Nothing
+            _NumContrOrgao_conv_J = Nothing
+            _CodPesProp_Conv_J = Nothing
+            _StatusPrestConta_conv_J = Nothing
+            _AdmCarteira_conv_J = Nothing
+            _OcultarCustasAdm_conv_J = Nothing
+            _NumPcb_conv_J = Nothing
+            _CategMovFin_conv_J = Nothing
+            _DataIniMed_conv_J = Nothing
+            _NumMed_conv_J = Nothing
+            _NumParc_conv_J = Nothing
+            _FreqMed_conv_J = Nothing
+            _FreqParc_conv_J = Nothing
+            _FreqPrimeiraParc_conv_J = Nothing
+            _UtilizarCodServicoFiscal_conv_J = Nothing
+            _MunicipioPorAcomp_conv_J = Nothing
         End Sub
         
         ''' <summary>

@@ -762,6 +762,41 @@ Partial Public MustInherit Class _ContratoVendaHist
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_conv_J = Nothing
+            Me._Obra_conv_J = Nothing
+            Me._NumContrato_conv_J = Nothing
+            Me._NumHist_conv_J = Nothing
+            Me._UsrCad_conv_J = Nothing
+            Me._CodCli_conv_J = Nothing
+            Me._DataCad_conv_J = Nothing
+            Me._DataInicio_conv_J = Nothing
+            Me._DataFim_conv_J = Nothing
+            Me._CodTipoCon_conv_J = Nothing
+            Me._CodTipoEst_conv_J = Nothing
+            Me._Anexos_conv_J = Nothing
+            Me._Status_conv_J = Nothing
+            Me._Objeto_conv_J = Nothing
+            Me._Obs_conv_J = Nothing
+            Me._EnderEntrega_conv_J = Nothing
+            Me._SetorEntrega_conv_J = Nothing
+            Me._CidadeEntrega_conv_J = Nothing
+            Me._UfEntrega_conv_J = Nothing
+            Me._CepEntrega_conv_J = Nothing
+            Me._ReferEntrega_conv_J = Nothing
+            Me._Situacao_conv_J = Nothing
+            Me._DataAssinatura_conv_J = Nothing
+            Me._DataVencimento_conv_J = Nothing
+            Me._DataIniObra_conv_J = Nothing
+            Me._DataPrestConta_conv_J = Nothing
+            Me._PrazoProrrog_conv_J = Nothing
+            Me._NumCm_conv_J = Nothing
+            Me._NumContrOrgao_conv_J = Nothing
+            Me._CodPesProp_Conv_J = Nothing
+            Me._StatusPrestConta_conv_J = Nothing
+            Me._AdmCarteira_conv_J = Nothing
+            Me._OcultarCustasAdm_conv_J = Nothing
+            Me._UtilizarCodServicoFiscal_conv_J = Nothing
+            Me._MunicipioPorAcomp_conv_J = Nothing
 
         End Sub
 

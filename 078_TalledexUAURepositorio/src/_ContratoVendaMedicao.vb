@@ -3102,10 +3102,30 @@ Public MustInherit Class _ContratoVendaMedicao
 
         ''' <summary>
         ''' Removes every condition from the wrapped JoinParameter. The cached _J fields of this
-        ''' instance still hold the old conditions afterwards.
+        ''' instance are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_cvm_J = Nothing
+            Me._Obra_cvm_J = Nothing
+            Me._NumContrato_cvm_J = Nothing
+            Me._Num_cvm_J = Nothing
+            Me._CodTipCon_cvm_J = Nothing
+            Me._NumMedicao_cvm_J = Nothing
+            Me._Parte_cvm_J = Nothing
+            Me._NumProcesso_cvm_J = Nothing
+            Me._DataMedicao_cvm_J = Nothing
+            Me._DataRecebimento_cvm_J = Nothing
+            Me._DataIni_cvm_J = Nothing
+            Me._DataFim_cvm_J = Nothing
+            Me._Status_cvm_J = Nothing
+            Me._Obs_cvm_J = Nothing
+            Me._DataCad_cvm_J = Nothing
+            Me._UsrCad_cvm_J = Nothing
+            Me._UsrAprov_cvm_J = Nothing
+            Me._DataAprov_cvm_J = Nothing
+            Me._UtilizarCodServicoFiscal_cvm_J = Nothing
+            Me._MunicipioPorAcomp_cvm_J = Nothing
         End Sub
 
         ''' <summary>

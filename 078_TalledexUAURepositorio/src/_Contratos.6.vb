@@ -424,11 +424,48 @@ Partial Public MustInherit Class _Contratos
 		End Sub
 
 		''' <summary>
-		''' Empties the shared dictionary only. The _J fields and the TearOff are not reset, so a
-		''' property already read keeps returning its earlier object and does not register it again.
+		''' Empties the shared dictionary and sets the _J fields back to Nothing, so a property
+		''' already read goes through TearOff again and registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_cont_J = Nothing
+			_Cod_cont_J = Nothing
+			_Obra_cont_J = Nothing
+			_CodPes_cont_J = Nothing
+			_Objeto_cont_J = Nothing
+			_DtCriacao_cont_J = Nothing
+			_DtInicio_cont_J = Nothing
+			_DtFim_cont_J = Nothing
+			_Quem_cont_J = Nothing
+			_Situacao_cont_J = Nothing
+			_Tipo_Cont_J = Nothing
+			_Estagio_Cont_J = Nothing
+			_Obs_cont_J = Nothing
+			_Status_cont_J = Nothing
+			_CondPag_cont_J = Nothing
+			_EndPag_cont_J = Nothing
+			_CondEnt_cont_J = Nothing
+			_TipoPgto_cont_J = Nothing
+			_TipoEndPag_cont_J = Nothing
+			_Anexos_Cont_J = Nothing
+			_Controle_cont_J = Nothing
+			_TipoCont_cont_J = Nothing
+			_EmpPaga_cont_J = Nothing
+			_EmpFatura_cont_J = Nothing
+			_TipoServMat_Cont_J = Nothing
+			_CasaDecQtde_Cont_J = Nothing
+			_CasaDecPreco_Cont_J = Nothing
+			_MotivoAlter_cont_J = Nothing
+			_CarenciaBloqueioPrazo_cont_J = Nothing
+			_Banco_cont_J = Nothing
+			_Conta_cont_J = Nothing
+			_CategMovFin_cont_J = Nothing
+			_ContratoAtual_cont_J = Nothing
+			_AdiantParcial_cont_J = Nothing
+			_NaoControlarEstAdiant_cont_J = Nothing
+			_TipoValorLimiteAdiant_cont_J = Nothing
+			_ValorLimiteAdiant_cont_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -3351,12 +3351,42 @@ Public MustInherit Class _ContratosHist
         End Sub
 
         ''' <summary>
-        ''' Removes every condition of this join, but the cached fields of this instance still hold
-        ''' their old references. Take a new JoinClause from Joins after clearing.
+        ''' Removes every condition of this join and sets the cached fields of this instance back
+        ''' to Nothing, so the next read registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ContHist_J = Nothing
+            _Cod_ContHist_J = Nothing
+            _Obra_ContHist_J = Nothing
+            _CodPes_ContHist_J = Nothing
+            _Objeto_ContHist_J = Nothing
+            _DtCriacao_ContHist_J = Nothing
+            _DtInicio_ContHist_J = Nothing
+            _DtFim_ContHist_J = Nothing
+            _Quem_ContHist_J = Nothing
+            _Situacao_ContHist_J = Nothing
+            _Tipo_ContHist_J = Nothing
+            _Estagio_ContHist_J = Nothing
+            _Obs_ContHist_J = Nothing
+            _Status_ContHist_J = Nothing
+            _CondPag_ContHist_J = Nothing
+            _EndPag_ContHist_J = Nothing
+            _CondEnt_ContHist_J = Nothing
+            _TipoPgto_ContHist_J = Nothing
+            _TipoEndPag_ContHist_J = Nothing
+            _Num_conthist_J = Nothing
+            _TipoCont_ContHist_J = Nothing
+            _EmpPaga_ContHist_J = Nothing
+            _EmpFatura_ContHist_J = Nothing
+            _TotalReaj_ContHist_J = Nothing
+            _TipoServMat_ContHist_J = Nothing
+            _CasaDecQtde_ContHist_J = Nothing
+            _CasaDecPreco_ContHist_J = Nothing
+            _MotivoAlter_contHist_J = Nothing
+            _CarenciaBloqueioPrazo_conthist_J = Nothing
+            _AdiantParcial_contHist_J = Nothing
 
         End Sub
 

@@ -359,6 +359,44 @@ Partial Public MustInherit Class _ControleComissao
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_ctrc_J = Nothing
+            Me._CodPes_ctrc_J = Nothing
+            Me._Obra_ctrc_J = Nothing
+            Me._NumVend_ctrc_J = Nothing
+            Me._NumComissao_ctrc_J = Nothing
+            Me._CodCargo_ctrc_J = Nothing
+            Me._ValComissao_ctrc_J = Nothing
+            Me._DataPgto_ctrc_J = Nothing
+            Me._PorcentVenda_ctrc_J = Nothing
+            Me._Status_ctrc_J = Nothing
+            Me._GerarProcesso_ctrc_J = Nothing
+            Me._NumProc_ctrc_J = Nothing
+            Me._DataLiberacao_ctrc_J = Nothing
+            Me._UsrPagou_ctrc_J = Nothing
+            Me._UsrCancelou_ctrc_J = Nothing
+            Me._DataCancelou_ctrc_J = Nothing
+            Me._Obs_ctrc_J = Nothing
+            Me._Anexos_ctrc_J = Nothing
+            Me._EmpresaProc_ctrc_J = Nothing
+            Me._ObraProc_ctrc_J = Nothing
+            Me._DataAcrescimo_ctrc_J = Nothing
+            Me._UsrAcrescimo_ctrc_J = Nothing
+            Me._ValAcrescimo_ctrc_J = Nothing
+            Me._DataDesconto_ctrc_J = Nothing
+            Me._UsrDesconto_ctrc_J = Nothing
+            Me._ValDesconto_ctrc_J = Nothing
+            Me._PgtoDireto_ctrc_J = Nothing
+            Me._TipoLanc_ctrc_J = Nothing
+            Me._NumRecibo_ctrc_J = Nothing
+            Me._UsrLiberacao_ctrc_J = Nothing
+            Me._EmpresaBanco_ctrc_J = Nothing
+            Me._NumeroBanco_ctrc_J = Nothing
+            Me._ContaBanco_ctrc_J = Nothing
+            Me._DataPrevPgto_ctrc_J = Nothing
+            Me._NumParc_ctrc_J = Nothing
+            Me._NumParcGer_ctc_J = Nothing
+            Me._TipoPar_ctc_J = Nothing
+            Me._StatusEscritura_ctc_J = Nothing
         End Sub
 
         ''' <summary>

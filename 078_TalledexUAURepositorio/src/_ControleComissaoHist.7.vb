@@ -502,6 +502,45 @@ Partial Public MustInherit Class _ControleComissaoHist
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumVhist_ctrc_J = Nothing
+            _NumComissao_ctrc_J = Nothing
+            _Empresa_ctrc_J = Nothing
+            _Obra_ctrc_J = Nothing
+            _NumVenda_ctrc_J = Nothing
+            _CodPes_ctrc_J = Nothing
+            _CodCargo_ctrc_J = Nothing
+            _ValComissao_ctrc_J = Nothing
+            _DataPgto_ctrc_J = Nothing
+            _PorcentVenda_ctrc_J = Nothing
+            _Status_ctrc_J = Nothing
+            _GerarProcesso_ctrc_J = Nothing
+            _NumProc_ctrc_J = Nothing
+            _DataLiberacao_ctrc_J = Nothing
+            _UsrPagou_ctrc_J = Nothing
+            _UsrCancelou_ctrc_J = Nothing
+            _DataCancelou_ctrc_J = Nothing
+            _Obs_ctrc_J = Nothing
+            _Anexos_ctrc_J = Nothing
+            _EmpresaProc_ctrc_J = Nothing
+            _ObraProc_ctrc_J = Nothing
+            _DataAcrescimo_ctrc_J = Nothing
+            _UsrAcrescimo_ctrc_J = Nothing
+            _ValAcrescimo_ctrc_J = Nothing
+            _DataDesconto_ctrc_J = Nothing
+            _UsrDesconto_ctrc_J = Nothing
+            _ValDesconto_ctrc_J = Nothing
+            _PgtoDireto_ctrc_J = Nothing
+            _TipoLanc_ctrc_J = Nothing
+            _NumRecibo_ctrc_J = Nothing
+            _UsrLiberacao_ctrc_J = Nothing
+            _EmpresaBanco_ctrc_J = Nothing
+            _NumeroBanco_ctrc_J = Nothing
+            _ContaBanco_ctrc_J = Nothing
+            _DataPrevPgto_ctrc_J = Nothing
+            _NumParc_ctrc_J = Nothing
+            _NumParcGer_ctc_J = Nothing
+            _TipoPar_ctc_J = Nothing
+            _StatusEscritura_ctc_J = Nothing
         End Sub
 
 

@@ -623,6 +623,9 @@ Protected Overrides Function GetInsertCommand() As Command
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_cfo_J = Nothing
+			Me._NumAbc_cfo_J = Nothing
+			Me._AtInat_cfo_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(FromJoinClause As _ControleFisicoOrcamento.JoinClause , ColumnParameter As Parameter , Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2072,6 +2072,19 @@ Public MustInherit Class _ControleSPCSerasa
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_cspc_J = Nothing
+            Me._Empresa_cspc_J = Nothing
+            Me._Obra_cspc_J = Nothing
+            Me._NumVen_cspc_J = Nothing
+            Me._TipoPar_cspc_J = Nothing
+            Me._NumParc_cspc_J = Nothing
+            Me._NumParcGer_cspc_J = Nothing
+            Me._ValParc_cspc_J = Nothing
+            Me._NumInt_cspc_J = Nothing
+            Me._Status_cspc_J = Nothing
+            Me._IdRegra_cspc_J = Nothing
+            Me._UsrCad_cspc_J = Nothing
+            Me._DataCad_cspc_J = Nothing
         End Sub
 
         Private _joinparameter As Talledex.UAU.DAL.JoinParameter

@@ -1313,6 +1313,14 @@ Public MustInherit Class _ControleValorLimitePlanejado
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Obra_cvlp_J = Nothing
+            _Empresa_cvlp_J = Nothing
+            _Num_cvlp_J = Nothing
+            _ValorLimite_cvlp_J = Nothing
+            _TipoControle_cvlp_J = Nothing
+            _Status_cvlp_J = Nothing
+            _UsrCad_cvlp_J = Nothing
+            _DataCad_cvlp_J = Nothing
         End Sub
 
         ''' <summary>

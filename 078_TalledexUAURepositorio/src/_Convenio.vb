@@ -1309,6 +1309,18 @@ MustInherit Public Class _Convenio
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_cnv_J = Nothing
+            _Banco_cnv_J = Nothing
+            _Conta_cnv_J = Nothing
+            _Tipo_cnv_J = Nothing
+            _Convenio_cnv_J = Nothing
+            _Agencia_cnv_J = Nothing
+            _UsrCad_cnv_J = Nothing
+            _DataCad_cnv_J = Nothing
+            _AtivoInat_cnv_J = Nothing
+            _ConfirmacaoAutomatica_cnv_J = Nothing
+            _UsaWorkspace_cnv_J = Nothing
+            _Workspace_cnv_J = Nothing
         End Sub
 		
         Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as Parameter,  _

@@ -661,6 +661,10 @@ Public MustInherit Class _ConversaoUnid
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _UnidPL_cu_J = Nothing
+            _UnidConvertida_cu_J = Nothing
+            _Fator_cu_J = Nothing
+            _QuemCad_cu_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

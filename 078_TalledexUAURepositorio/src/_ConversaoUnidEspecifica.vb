@@ -1117,6 +1117,11 @@ Public MustInherit Class _ConversaoUnidEspecifica
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()       
+			Me._CodIns_cue_J = Nothing
+			Me._UnidOrigem_cue_J = Nothing
+			Me._UnidConvertida_cue_J = Nothing
+			Me._Fator_cue_J = Nothing
+			Me._QuemCad_cue_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause as JoinClause,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition

@@ -980,6 +980,10 @@ Public MustInherit Class _CoordenadasTerreno
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumSeq_CoorTerr_J = Nothing
+            Me._Codigo_CoorTerr_J = Nothing
+            Me._Latitude_CoorTerr_J = Nothing
+            Me._Longitude_CoorTerr_J = Nothing
         End Sub
 
         ''' <summary>

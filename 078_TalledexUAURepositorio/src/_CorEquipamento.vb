@@ -827,6 +827,10 @@ Public MustInherit Class _CorEquipamento : Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_CorEqu_J = Nothing
+            _DescCor_CorEqu_J = Nothing
+            _DataAlt_CorEqu_J = Nothing
+            _UsrAlt_CorEqu_J = Nothing
         End Sub
 
         Private _joinparameter As JoinParameter

@@ -1350,6 +1350,19 @@ Public MustInherit Class _CotaNet
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ctn_J = Nothing
+            _NumCot_ctn_J = Nothing
+            _DataGer_ctn_J = Nothing
+            _Usuario_ctn_J = Nothing
+            _Site_ctn_J = Nothing
+            _LoginUsr_ctn_J = Nothing
+            _PrazoCotaNet_ctn_J = Nothing
+            _ComentariosNet_ctn_J = Nothing
+            _AvisoCotaNet_ctn_J = Nothing
+            _LiberarCotaNet_ctn_J = Nothing
+            _PrazoCompraNet_ctn_J = Nothing
+            _CasaDecQtde_Ctn_J = Nothing
+            _CasaDecPreco_Ctn_J = Nothing
         End Sub
 
         ''' <summary>

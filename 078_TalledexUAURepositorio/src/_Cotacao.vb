@@ -2295,10 +2295,28 @@ Public MustInherit Class _Cotacao
 
         ''' <summary>
         ''' Removes every join condition of this join, including those added through TearOff and
-        ''' AddJoinCondition. The cached conditions in the fields of this class are not cleared.
+        ''' AddJoinCondition. The cached conditions in this class's fields are also cleared.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_cot_J = Nothing
+            _Num_cot_J = Nothing
+            _Data_cot_J = Nothing
+            _Cotador_cot_J = Nothing
+            _Status_cot_J = Nothing
+            _Obs_cot_J = Nothing
+            _Tipo_cot_J = Nothing
+            _Anexos_cot_J = Nothing
+            _Descricao_cot_J = Nothing
+            _HistLanc_cot_J = Nothing
+            _CategMovFin_cot_J = Nothing
+            _NumCotG_cot_J = Nothing
+            _CasaDecQtde_Cot_J = Nothing
+            _CasaDecPreco_Cot_J = Nothing
+            _HistLancPago_cot_J = Nothing
+            _EmailResposta_cot_J = Nothing
+            _TipoPrecoMeta_cot_J = Nothing
+            _UsrCad_cot_J = Nothing
         End Sub
 
         ''' <summary>

@@ -669,6 +669,10 @@ Public MustInherit Class _CotacaoForn
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_cotForn_J = Nothing
+            _NumCot_cotForn_J = Nothing
+            _CodForn_cotForn_J = Nothing
+            _StatusWeb_cotForn_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

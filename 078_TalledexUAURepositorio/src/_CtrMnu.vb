@@ -573,6 +573,8 @@ Public MustInherit Class _CtrMnu
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumMod_ctrmnu_J = Nothing
+			Me._CodMnu_ctrmnu_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As _CtrMnu.JoinClause, ColumnParameter As Parameter, _ 

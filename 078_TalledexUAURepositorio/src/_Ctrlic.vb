@@ -850,6 +850,10 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 _joinparameter.JoinConditions.Clear()
+_Term_J = Nothing
+_Log_J = Nothing
+_Hor_J = Nothing
+_LibLic_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -784,6 +784,17 @@ Inherits ListJoinsParameter
             End Sub
             Protected Sub ClearJoinConditions()
                 _joinparameter.JoinConditions.Clear()
+                _Num_abc_J = Nothing
+                _EmpresaOrc_abc_J = Nothing
+                _ObraOrc_abc_J = Nothing
+                _CodOrc_abc_J = Nothing
+                _Data_abc_J = Nothing
+                _Quem_abc_J = Nothing
+                _DataTermino_abc_J = Nothing
+                _AtInat_abc_J = Nothing
+                _Distribuida_abc_J = Nothing
+                _DescGestao_abc_J = Nothing
+                _NumGestao_abc_J = Nothing
             End Sub
             ''' <summary>
             ''' With FromJoinClause given, the column is qualified as "[alias].[column]", using

@@ -918,6 +918,12 @@ Public MustInherit Class _CustaProprietarioCustaImovel
 #Region "Manual Join"
         Protected Sub ClearJoinConditions()
             _joinParameter.JoinConditions.Clear()
+            _Empresa_cpci_J = Nothing
+            _Prod_cpci_J = Nothing
+            _NumPer_cpci_J = Nothing
+            _CodPesCpd_cpci_J = Nothing
+            _NumCpd_cpci_J = Nothing
+            _NumCim_cpci_J = Nothing
         End Sub
 
         ''' <summary>

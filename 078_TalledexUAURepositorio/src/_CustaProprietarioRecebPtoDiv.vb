@@ -1905,6 +1905,21 @@ Public class JoinClause
        
        Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_EmpresaCpd_cprd_J = Nothing
+		_ProdCpd_cprd_J = Nothing
+		_NumPerCpd_cprd_J = Nothing
+		_CodPesCpd_cprd_J = Nothing
+		_NumCpd_cprd_J = Nothing
+		_EmpresaRpd_cprd_J = Nothing
+		_ObraRpd_cprd_J = Nothing
+		_NumVendRpd_cprd_J = Nothing
+		_TipoRpd_cprd_J = Nothing
+		_NumParcRpd_cprd_J = Nothing
+		_NumRecebRpd_cprd_J = Nothing
+		_TipoRpgRpd_cprd_J = Nothing
+		_NumContRpd_cprd_J = Nothing
+		_ParcTypeRpd_cprd_J = Nothing
+		_NumParcGerRpd_cprd_J = Nothing
        End Sub
        
 

@@ -1088,6 +1088,16 @@ Public MustInherit Class _CustasProprietarioContasReceber
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _EmpresaCpd_cpcr_J = Nothing
+            _ProdCpd_cpcr_J = Nothing
+            _NumPerCpd_cpcr_J = Nothing
+            _CodPesCpd_cpcr_J = Nothing
+            _NumCpd_cpcr_J = Nothing
+            _Obra_cpcr_J = Nothing
+            _NumVend_cpcr_J = Nothing
+            _NumParc_cpcr_J = Nothing
+            _TipoPar_cpcr_J = Nothing
+            _NumParcGer_cpcr_J = Nothing
         End Sub
 
         ''' <summary>

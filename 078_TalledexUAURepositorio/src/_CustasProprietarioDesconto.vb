@@ -1339,11 +1339,23 @@ Public MustInherit Class _CustasProprietarioDesconto
 			End Sub
 			
 			''' <summary>
-			''' Clears the conditions from the shared JoinParameter. The cached _J fields are not
-			''' cleared, so they can still refer to conditions that were removed.
+			''' Clears the conditions from the shared JoinParameter. The cached _J fields are
+			''' set back to Nothing as well.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_EmpresaCpd_cpds_J = Nothing
+				_ProdCpd_cpds_J = Nothing
+				_NumPerCpd_cpds_J = Nothing
+				_CodPesCpd_cpds_J = Nothing
+				_NumCpd_cpds_J = Nothing
+				_EmpresaDct_cpds_J = Nothing
+				_ObraDct_cpds_J = Nothing
+				_NumVendDct_cpds_J = Nothing
+				_TipoDct_cpds_J = Nothing
+				_NumParcDct_cpds_J = Nothing
+				_NumParcGerDct_cpds_J = Nothing
+				_NumDct_cpds_J = Nothing
 			End Sub
 
 

@@ -2300,11 +2300,36 @@ Public MustInherit Class _CustasProprietarioDivisao
         End Sub
 
         ''' <summary>
-        ''' Clears the shared conditions only. The cached condition fields of this JoinClause
-        ''' keep referring to the removed conditions.
+        ''' Clears the shared conditions and sets the cached condition fields of this
+        ''' JoinClause back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_cpd_J = Nothing
+            _Prod_cpd_J = Nothing
+            _NumPer_cpd_J = Nothing
+            _CodPes_cpd_J = Nothing
+            _Num_cpd_J = Nothing
+            _PorcProprietario_cpd_J = Nothing
+            _ValCustas_cpd_J = Nothing
+            _ValTxAdm_cpd_J = Nothing
+            _ValCPMF_cpd_J = Nothing
+            _Status_cpd_J = Nothing
+            _UsrCad_cpd_J = Nothing
+            _DataCad_cpd_J = Nothing
+            _DataRepasse_cpd_J = Nothing
+            _PossuiDiaRepasse_cpd_J = Nothing
+            _HistLancRec_cpd_J = Nothing
+            _CapRepasse_cpd_J = Nothing
+            _Complemento_cpd_J = Nothing
+            _PorcTaxaAdm_cpd_J = Nothing
+            _TipoLanc_cpd_J = Nothing
+            _ValImposto_cpd_J = Nothing
+            _EmpresaBanco_cpd_J = Nothing
+            _NumeroBanco_cpd_J = Nothing
+            _ContaBanco_cpd_J = Nothing
+            _NumCpda_cpd_J = Nothing
+            _CapTxAdm_cpd_J = Nothing
         End Sub
 
         ''' <summary>

@@ -998,6 +998,17 @@ Partial Public MustInherit Class _CustasProprietarioDivisaoApuracao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_cpda_J = Nothing
+            _Empresa_cpda_J = Nothing
+            _Obra_cpda_J = Nothing
+            _NumVenda_cpda_J = Nothing
+            _CodPesProprietario_cpda_J = Nothing
+            _DataRecebimento_cpda_J = Nothing
+            _ValBaseImpostoTotal_cpda_J = Nothing
+            _ValImpostoRetidoTotal_cpda_J = Nothing
+            _EmpresaNf_cpda_J = Nothing
+            _NumNf_cpda_J = Nothing
+            _NumRepasseRpp_cpda_J = Nothing
 
         End Sub
 

@@ -1052,6 +1052,13 @@ Public MustInherit Class _CustasProprietarioDivisaoApuracaoImpostoRetido
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCpda_cpdi_J = Nothing
+			Me._TipoImposto_cpdi_J = Nothing
+			Me._CAP_cpdi_J = Nothing
+			Me._ValBase_cpdi_J = Nothing
+			Me._PorcAliquotaImposto_cpdi_J = Nothing
+			Me._ValImposto_cpdi_J = Nothing
+			Me._HistLanc_cpdi_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

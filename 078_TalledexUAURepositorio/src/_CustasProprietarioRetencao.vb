@@ -678,6 +678,15 @@ Partial Public MustInherit Class _CustasProprietarioRetencao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear() 
+            _EmpresaCpd_cpr_J = Nothing
+            _ProdCpd_cpr_J = Nothing
+            _NumPerCpd_cpr_J = Nothing
+            _CodPesCpd_cpr_J = Nothing
+            _NumCpd_cpr_J = Nothing
+            _EmpresaCrp_cpr_J = Nothing
+            _ObraCrp_cpr_J = Nothing
+            _NumVendCrp_cpr_J = Nothing
+            _NumParcCrp_cpr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As  JoinCondition

@@ -1803,6 +1803,18 @@ Public MustInherit Class _CustasTipo
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear ()
+			Me._Num_Ctp_J = Nothing
+			Me._Descr_Ctp_J = Nothing
+			Me._DataCad_Ctp_J = Nothing
+			Me._UsrCad_Ctp_J = Nothing
+			Me._CobrarTxAdm_Ctp_J = Nothing
+			Me._CobrarJuros_Ctp_J = Nothing
+			Me._CobrarMulta_Ctp_J = Nothing
+			Me._CobrarImposto_Ctp_J = Nothing
+			Me._AtInat_Ctp_J = Nothing
+			Me._CobrarCorrecao_Ctp_J = Nothing
+			Me._CobrarCPMF_Ctp_J = Nothing
+			Me._RepassarLocador_Ctp_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1101,6 +1101,15 @@ End Class
 	 	Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Id_dbp = Nothing
+			_Empresa_dbp = Nothing
+			_Obra_dbp = Nothing
+			_NumProc_dbp = Nothing
+			_NumParcProc_dbp = Nothing
+			_CodPessoa_dbp = Nothing
+			_Banco_dbp = Nothing
+			_Agencia_dbp = Nothing
+			_Conta_dbp = Nothing
 		End Sub	
 
 

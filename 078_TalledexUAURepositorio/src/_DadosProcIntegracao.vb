@@ -1468,6 +1468,21 @@ Public MustInherit Class _DadosProcIntegracao
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_Proc_J = Nothing
+            Me._Num_Proc_J = Nothing
+            Me._Obra_Proc_J = Nothing
+            Me._CodForn_Proc_J = Nothing
+            Me._EmpPaga_Proc_J = Nothing
+            Me._EmpFatura_Proc_J = Nothing
+            Me._NumProcUau_Proc_J = Nothing
+            Me._LogErros_Proc_J = Nothing
+            Me._StatusRegistro_Proc_J = Nothing
+            Me._LoteRegistros_Proc_J = Nothing
+            Me._ReplanejarAutomatico_Proc_J = Nothing
+            Me._GrupoRateioRecibo_proc_J = Nothing
+            Me._GerarDocFiscal_proc_J = Nothing
+            Me._DtDocFiscal_Proc_J = Nothing
+            Me._TipoDoc_Proc_J = Nothing
         End Sub
         ''' <summary>
         ''' Adds or reuses a join condition keyed by column name. A second call that produces

@@ -570,12 +570,42 @@ Partial Public MustInherit Class _DadosProcParam
 		End Sub
 
 		''' <summary>
-		''' Only the conditions held by the join parameter are cleared. The cached _J fields keep
-		''' their values, so a property read before this call still returns its earlier condition
-		''' object afterwards.
+		''' The conditions held by the join parameter are cleared and the cached _J fields are
+		''' set back to Nothing, so a property read after this call registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ProcPar_J = Nothing
+			_Obra_ProcPar_J = Nothing
+			_NumProc_ProcPar_J = Nothing
+			_CasaDecQtde_ProcPar_J = Nothing
+			_CasaDecPreco_ProcPar_J = Nothing
+			_CodDepartamento_ProcPar_J = Nothing
+			_ReterImposto_ProcPar_J = Nothing
+			_TipoImposto_ProcPar_J = Nothing
+			_Aliquota_ProcPar_J = Nothing
+			_DataBaseImposto_ProcPar_J = Nothing
+			_Protocolo_ProcPar_J = Nothing
+			_Adiantamento_ProcPar_J = Nothing
+			_TipoFolha_ProcPar_J = Nothing
+			_PorcJuro_ProcPar_J = Nothing
+			_PorcMulta_ProcPar_J = Nothing
+			_TipoJuro_ProcPar_J = Nothing
+			_QtdeParcelas_ProcPar_J = Nothing
+			_Retroagir_ProcPar_J = Nothing
+			_NumCsf_ProcPar_J = Nothing
+			_NumCidPracaPgto_ProcPar_J = Nothing
+			_ChaveNFe_ProcPar_J = Nothing
+			_StatusNFe_ProcPar_J = Nothing
+			_EmpresaProcPaiReemb_ProcPar_J = Nothing
+			_ObraProcPaiReemb_ProcPar_J = Nothing
+			_NumProcPaiReemb_ProcPar_J = Nothing
+			_ApropDataPgto_procpar_J = Nothing
+			_ObservacaoErro_ProcPar_J = Nothing
+			_NumCimp_procpar_J = Nothing
+			_MedicaoZero_ProcPar_J = Nothing
+			_StatusReemb_ProcPar_J = Nothing
+			_Frete_ProcPar_J = Nothing
 		End Sub
 
 		''' <summary>
@@ -627,7 +657,7 @@ Partial Public MustInherit Class _DadosProcParam
 		Public ReadOnly Property Empresa_ProcPar() As JoinCondition 
 			Get
 				' The condition is taken from TearOff on the first read and kept. Later reads
-				' return the same object, and ClearJoinConditions does not reset this field.
+				' return the same object until ClearJoinConditions resets this field.
 				If _Empresa_ProcPar_J Is Nothing Then
 					_Empresa_ProcPar_J = TearOff.Empresa_ProcPar
 				End If

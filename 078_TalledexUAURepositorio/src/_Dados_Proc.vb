@@ -1886,6 +1886,25 @@ Public MustInherit Class _Dados_Proc
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_proc_J = Nothing
+			Me._Num_Proc_J = Nothing
+			Me._Obra_Proc_J = Nothing
+			Me._User_Proc_J = Nothing
+			Me._CodForn_Proc_J = Nothing
+			Me._Data_Proc_J = Nothing
+			Me._NumCot_Proc_J = Nothing
+			Me._TipoDoc_Proc_J = Nothing
+			Me._IntExt_Proc_J = Nothing
+			Me._ObrFiscal_Proc_J = Nothing
+			Me._Contato_Proc_J = Nothing
+			Me._CodMed_Proc_J = Nothing
+			Me._EmpPaga_Proc_J = Nothing
+			Me._EmpFatura_Proc_J = Nothing
+			Me._Contrato_Proc_J = Nothing
+			Me._OrdemCompra_Proc_J = Nothing
+			Me._CategProc_proc_J = Nothing
+			Me._Anexos_proc_J = Nothing
+			Me._NumEnt_Proc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _

@@ -1394,6 +1394,14 @@ Public MustInherit Class _Dashboard
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_dash_J = Nothing
+			_NumDashMod_dash_J = Nothing
+			_Nome_dash_J = Nothing
+			_AtInat_dash_J = Nothing
+			_UsrCad_dash_J = Nothing
+			_DataCad_dash_J = Nothing
+			_UsrAlt_dash_J = Nothing
+			_DataAlt_dash_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1269,6 +1269,14 @@ Public MustInherit Class _DashboardModelo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_dashmod_J = Nothing
+            Me._NumEtc_dashmod_J = Nothing
+            Me._NumCons_dashmod_J = Nothing
+            Me._NumEcg_dashmod_J = Nothing
+            Me._IntExtCons_dashmod_J = Nothing
+            Me._IntExtEstrut_dashmod_J = Nothing
+            Me._Descricao_dashmod_J = Nothing
+            Me._Xml_dashmod_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _DashboardModelo.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1092,6 +1092,11 @@ Public MustInherit Class _DashboardParametro
 
 		Protected Sub ClearJoinConditions() 
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumDash_dashp_J = Nothing
+			Me._NumCons_dashp_J = Nothing
+			Me._Parametro_dashp_J = Nothing
+			Me._IntExtCons_dashp_J = Nothing
+			Me._ValorDef_dashp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -531,6 +531,8 @@ End Class
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodTV_dtv_J = Nothing
+            _Data_dtv_J = Nothing
         End Sub
 
         ''' <summary>

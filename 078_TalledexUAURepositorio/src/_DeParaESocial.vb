@@ -1051,6 +1051,12 @@ End Sub
 	Private _tearOff as TearOffJoinParameter
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()			
+			_Num_dpes_J = Nothing
+			_Tipo_dpes_J = Nothing
+			_CodUAU_dpes_J = Nothing
+			_CodESocial_dpes_J = Nothing
+			_UsrAlt_dpes_J = Nothing
+			_DataAlt_dpes_J = Nothing
 		End Sub
             Public Sub AddResultColumn (ByVal ColumnName as String)
                _joinparameter.AddResultColumnFromJoinedTable(ColumnName)

@@ -702,6 +702,8 @@ Public MustInherit Class _DeParaEstrutura
 
 		Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._CodEstrutOrig_DPEst_J = Nothing
+				Me._CodEstrutUau_DPEst_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -827,6 +827,9 @@ End Class
 
         Protected Overloads Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Origem_DPImpFol_J = Nothing
+            _ValorPara_DPImpFol_J = Nothing
+            _ValorDe_DPImpFol_J = Nothing
 
         End Sub
 

@@ -106,9 +106,45 @@ Partial Public MustInherit Class _DecimoTerceiro
             ''' Remove all left expression joined table in the IQueryable object.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
-					' Only the JoinParameter's dictionary is emptied. The per-column fields cached
-					' in this class are left as they are.
+					' Empties the JoinParameter's dictionary and sets the per-column fields cached
+					' in this class back to Nothing.
 					_joinparameter.JoinConditions.Clear()
+					_NumCapRH_DTer_J = Nothing
+					_DataFolha_DTer_J = Nothing
+					_Empresa_DTer_J = Nothing
+					_Obra_DTer_J = Nothing
+					_ValBruto_DTer_J = Nothing
+					_ValProvento_DTer_J = Nothing
+					_ValDesconto_DTer_J = Nothing
+					_ValLiquido_DTer_J = Nothing
+					_ValFgts_DTer_J = Nothing
+					_ValTribFgts_Dter_J = Nothing
+					_ValTribInss_Dter_J = Nothing
+					_ValTribIrrf_Dter_J = Nothing
+					_PorcAliqIrrf_Dter_J = Nothing
+					_PorcAliqInss_Dter_J = Nothing
+					_ValDepIrrf_Dter_J = Nothing
+					_QtdeHExtra_Dter_J = Nothing
+					_ValRemuneracao_Dter_J = Nothing
+					_QtdeRemuneracao_Dter_J = Nothing
+					_UsrCad_Dter_J = Nothing
+					_DataCad_Dter_J = Nothing
+					_NumProc_Dter_J = Nothing
+					_LancManual_DTer_J = Nothing
+					_EmpresaProc_Dter_J = Nothing
+					_ObraProc_Dter_J = Nothing
+					_DataPgto_Dter_J = Nothing
+					_CAP_Dter_J = Nothing
+					_DataPrevistaPgto_Dter_J = Nothing
+					_ValSalBase_DTer_J = Nothing
+					_DescontaFaltas_DTer_J = Nothing
+					_CodCargo_DTer_J = Nothing
+					_NumFunc_DTer_J = Nothing
+					_CodDep_DTer_J = Nothing
+					_Reintegrado_DTer_J = Nothing
+					_BaseBrutaIRRF_Dter_J = Nothing
+					_VlrDedIRRFPensao_Dter_J = Nothing
+					_IndicaCalculoIRRF_Dter_J = Nothing
 			End Sub
 
 			''' <summary>

@@ -1420,10 +1420,17 @@ Public MustInherit Class _DeclaracaoEscolar
         End Sub
         ''' <summary>
         ''' This clears every condition of the join, including those cached in this clause's
-        ''' properties. Those properties still return the old objects afterwards.
+        ''' properties. Those properties register new conditions on their next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodFunc_DecEscolar_J = Nothing
+            _CodDepCad_DecEscolar_J = Nothing
+            _DataDeclaracao_DecEscolar_J = Nothing
+            _Observacao_DecEscolar_J = Nothing
+            _UsrAlt_DecEscolar_J = Nothing
+            _DataAlt_DecEscolar_J = Nothing
+            _Anexos_DecEscolar_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

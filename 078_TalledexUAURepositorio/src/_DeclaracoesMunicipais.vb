@@ -1139,6 +1139,12 @@ Public MustInherit Class _DeclaracoesMunicipais
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_dm_J = Nothing
+            Me._Empresa_dm_J = Nothing
+            Me._DataGeracao_dm_J = Nothing
+            Me._DataCad_dm_J = Nothing
+            Me._UsrCad_dm_J = Nothing
+            Me._Tipo_dm_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, _

@@ -952,6 +952,14 @@ Public MustInherit Class _DeclaracoesMunicipaisNotasFiscais
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_dmnf_J = Nothing
+			Me._NumDm_dmnf_J = Nothing
+			Me._TipoNF_dmnf_J = Nothing
+			Me._EmpresaNF_dmnf_J = Nothing
+			Me._NumNF_dmnf_J = Nothing
+			Me._SituacaoNF_dmnf_J = Nothing
+			Me._DataCad_dmnf_J = Nothing
+			Me._UsrCad_dmnf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1089,6 +1089,12 @@ Partial Public MustInherit Class _Departamentos
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_cad_J = Nothing
+            Me._Descr_cad_J = Nothing
+            Me._Anexos_cad_J = Nothing
+            Me._UsrAlt_Cad_J = Nothing
+            Me._DataAlt_Cad_J = Nothing
+            Me._AtInat_Cad_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -2001,6 +2001,32 @@ Public MustInherit Class _Dependente
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodFunc_Dep_J = Nothing
+            Me._CodDepCad_Dep_J = Nothing
+            Me._DataCasam_Dep_J = Nothing
+            Me._CartorioNasc_Dep_J = Nothing
+            Me._TermoNasc_Dep_J = Nothing
+            Me._LivroNasc_Dep_J = Nothing
+            Me._FolhaNasc_Dep_J = Nothing
+            Me._DataCertidao_Dep_J = Nothing
+            Me._DataBaixa_Dep_J = Nothing
+            Me._DepIrrf_Dep_J = Nothing
+            Me._DepSalFam_Dep_J = Nothing
+            Me._NumGPar_Dep_J = Nothing
+            Me._UsrAlt_Dep_J = Nothing
+            Me._DataAlt_Dep_J = Nothing
+            Me._Invalido_Dep_J = Nothing
+            Me._Situacao_Dep_J = Nothing
+            Me._Permanente_Dep_J = Nothing
+            Me._Universitario_Dep_J = Nothing
+            Me._DataInicio_Dep_J = Nothing
+            Me._DataCancelamento_Dep_J = Nothing
+            Me._PensaoAlim_Dep_J = Nothing
+            Me._Percentual_Dep_J = Nothing
+            Me._Valor_Dep_J = Nothing
+            Me._DtInicioPens_Dep_J = Nothing
+            Me._DtTerminoPens_Dep_J = Nothing
+            Me._DataBaixaIRRF_Dep_J = Nothing
         End Sub
 
         ''' <summary>

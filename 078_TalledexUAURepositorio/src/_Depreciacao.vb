@@ -1515,6 +1515,18 @@ Public MustInherit Class _Depreciacao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_dep_J = Nothing
+            Me._DataIncid_dep_J = Nothing
+            Me._Desc_dep_J = Nothing
+            Me._UsrCad_dep_J = Nothing
+            Me._DataCad_dep_J = Nothing
+            Me._UsrAlt_dep_J = Nothing
+            Me._DataAlt_dep_J = Nothing
+            Me._Prazo_dep_J = Nothing
+            Me._Taxa_dep_J = Nothing
+            Me._Anexos_dep_J = Nothing
+            Me._Cap_Dep_J = Nothing
+            Me._CodDepAux_Dep_J = Nothing
         End Sub
 
         ''' <summary>

@@ -832,6 +832,11 @@ Public MustInherit Class _DepreciacaoAno
 		
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._NumPat_DepAno_J = Nothing
+				Me._Ano_DepAno_J = Nothing
+				Me._Valor_DepAno_J = Nothing
+				Me._UsrCad_DepAno_J = Nothing
+				Me._DataCad_DepAno_J = Nothing
 			End Sub
 		
 			Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

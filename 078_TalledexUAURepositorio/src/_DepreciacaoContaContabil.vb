@@ -904,6 +904,12 @@ Public MustInherit Class _DepreciacaoContaContabil
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodDep_depcc_J = Nothing
+            _NumMscPlc_depcc_J = Nothing
+            _AnoPlc_depcc_J = Nothing
+            _ContaPlc_depcc_J = Nothing
+            _DataCad_depcc_J = Nothing
+            _UsrCad_depcc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

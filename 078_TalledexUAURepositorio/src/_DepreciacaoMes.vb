@@ -1572,6 +1572,16 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._NumPat_DepMes_J = Nothing
+Me._Ano_DepMes_J = Nothing
+Me._Empresa_DepMes_J = Nothing
+Me._NumProc_DepMes_J = Nothing
+Me._Obra_DepMes_J = Nothing
+Me._CodIns_DepMes_J = Nothing
+Me._DataDepreciacao_DepMes_J = Nothing
+Me._Valor_DepMes_J = Nothing
+Me._Taxa_DepMes_J = Nothing
+Me._ValDiferenca_DepMes_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(FromJoinClause As _DepreciacaoMes.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

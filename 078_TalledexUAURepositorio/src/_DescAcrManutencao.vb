@@ -1269,6 +1269,17 @@ Public MustInherit Class _DescAcrManutencao
 
 		Protected Sub ClearJoinConditions()			
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumSeq_DescAcrMnt_J = Nothing
+			Me._NumMnt_DescAcrMnt_J = Nothing
+			Me._NumPatMnt_DescAcrMnt_J = Nothing
+			Me._Valor_DescAcrMnt_J = Nothing
+			Me._EmpDescCot_DescAcrMnt_J = Nothing
+			Me._CodFornDescCot_DescAcrMnt_J = Nothing
+			Me._NumCotDescCot_DescAcrMnt_J = Nothing
+			Me._NumSimDescCot_DescAcrMnt_J = Nothing
+			Me._CondicaoDescCot_DescAcrMnt_J = Nothing
+			Me._Tipo_DescAcrMnt_J = Nothing
+			Me._TipoDescCot_DescAcrMnt_J = Nothing
 		End Sub
 		
 		''' <summary>

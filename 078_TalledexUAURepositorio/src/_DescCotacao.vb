@@ -841,6 +841,18 @@ Public MustInherit Class _DescCotacao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_DescCot_J = Nothing
+            _CodForn_DescCot_J = Nothing
+            _NumCot_DescCot_J = Nothing
+            _NumSim_DescCot_J = Nothing
+            _Condicao_DescCot_J = Nothing
+            _Desconto_DescCot_J = Nothing
+            _Descricao_DescCot_J = Nothing
+            _HistLanc_DescCot_J = Nothing
+            _Cap_DescCot_J = Nothing
+            _DataAlt_DescCot_J = Nothing
+            _UsrAlt_DescCot_J = Nothing
+            _Tipo_DescCot_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2016,6 +2016,22 @@ Public MustInherit Class _DescItensContratoHist
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_descIHist_J = Nothing
+			_Contrato_descIHist_J = Nothing
+			_NumHist_DescIHist_J = Nothing
+			_Item_descIHist_J = Nothing
+			_Cod_DescIHist_J = Nothing
+			_Taxa_descIHist_J = Nothing
+			_DtCriacao_descIHist_J = Nothing
+			_Venc_descIHist_J = Nothing
+			_ItemProc_descIHist_J = Nothing
+			_Forn_descIHist_J = Nothing
+			_CAP_descIHist_J = Nothing
+			_Quem_descIHist_J = Nothing
+			_CodigoCmf_descIHist_J = Nothing
+			_ChqNominal_descIHist_J = Nothing
+			_Valor_descIHist_J = Nothing
+			_FornProcPrincipal_DescIHist_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, _

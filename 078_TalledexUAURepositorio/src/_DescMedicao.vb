@@ -862,6 +862,18 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_DescM_J = Nothing
+			Me._Contrato_DescM_J = Nothing
+			Me._CodMed_DescM_J = Nothing
+			Me._NumDescMed_DescM_J = Nothing
+			Me._Valor_DescM_J = Nothing
+			Me._Obs_DescM_J = Nothing
+			Me._CalcDesc_DescM_J = Nothing
+			Me._Tipo_DescM_J = Nothing
+			Me._CodMedOrigem_DescM_J = Nothing
+			Me._CodDescI_DescM_J = Nothing
+			Me._TaxaDescI_DescM_J = Nothing
+			Me._Item_descM_J = Nothing
 		End Sub
 
 Public Function AddJoinCondition(FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

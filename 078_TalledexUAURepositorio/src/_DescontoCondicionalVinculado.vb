@@ -1788,6 +1788,18 @@ Public MustInherit Class _DescontoCondicionalVinculado
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            Empresa_dcv_J = Nothing
+            Obra_dcv_J = Nothing
+            NumVend_dcv_J = Nothing
+            NumParc_dcv_J = Nothing
+            NumParcGer_dcv_J = Nothing
+            Tipo_dcv_J = Nothing
+            TipoValor_dcv_J = Nothing
+            Valor_dcv_J = Nothing
+            ReferenciaDataLimite_dcv_J = Nothing
+            Dia_dcv_J = Nothing
+            UsrCad_dcv_J = Nothing
+            DataCad_dcv_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1652,6 +1652,19 @@ End Class
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_dcvh_J = Nothing
+            _Obra_dcvh_J = Nothing
+            _NumVend_dcvh_J = Nothing
+            _NumParc_dcvh_J = Nothing
+            _NumParcGer_dcvh_J = Nothing
+            _Tipo_dcvh_J = Nothing
+            _NumVhist_dcvh_J = Nothing
+            _TipoValor_dcvh_J = Nothing
+            _Valor_dcvh_J = Nothing
+            _ReferenciaDataLimite_dcvh_J = Nothing
+            _Dia_dcvh_J = Nothing
+            _UsrCad_dcvh_J = Nothing
+            _DataCad_dcvh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

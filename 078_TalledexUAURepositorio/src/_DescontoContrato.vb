@@ -2491,11 +2491,31 @@ Public MustInherit Class _DescontoContrato
 
         ''' <summary>
         ''' Removes every condition from the underlying JoinParameter. The cached condition
-        ''' fields of this JoinClause are not cleared, so after this call they still point to
-        ''' conditions that are no longer in JoinConditions.
+        ''' fields of this JoinClause are set back to Nothing too, so their next read
+        ''' registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Cod_DescCon_J = Nothing
+            _Descr_DescCon_J = Nothing
+            _AtInat_DescCon_J = Nothing
+            _Taxa_DescCon_J = Nothing
+            _Venc_DescCon_J = Nothing
+            _ItemProc_DescCon_J = Nothing
+            _Forn_DescCon_J = Nothing
+            _Cap_DescCon_J = Nothing
+            _DataCad_DescCon_J = Nothing
+            _UsrCad_DescCon_J = Nothing
+            _Tipo_DescCon_J = Nothing
+            _CodigoCmf_DescCon_J = Nothing
+            _ChqNominal_DescCon_J = Nothing
+            _Valor_DescCon_J = Nothing
+            _TipoPgto_DescCon_J = Nothing
+            _NumImp_DescCon_J = Nothing
+            _FornProcPrincipal_DescCon_J = Nothing
+            _HistLanc_DescCon_J = Nothing
+            _HistLancPago_descCon_J = Nothing
+            _GeraTributoSobreRetencao_DescCon_J = Nothing
 
         End Sub
 

@@ -1914,6 +1914,22 @@ Public Class JoinClause
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_Dct_J = Nothing
+			_Obra_Dct_J = Nothing
+			_NumVend_Dct_J = Nothing
+			_Tipo_Dct_J = Nothing
+			_NumParc_Dct_J = Nothing
+			_NumParcGer_Dct_J = Nothing
+			_Num_Dct_J = Nothing
+			_ValCustas_Dct_J = Nothing
+			_UsrCad_Dct_J = Nothing
+			_DataCad_Dct_J = Nothing
+			_NumCtp_Dct_J = Nothing
+			_CobrarTxAdm_Dct_J = Nothing
+			_RepassarLocador_Dct_J = Nothing
+			_CobrarCPMF_Dct_J = Nothing
+			_Obs_Dct_J = Nothing
+			_CapRepasse_dct_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1033,6 +1033,11 @@ Public Class JoinClause
 
         Protected Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._NumDes_des_J = Nothing
+           Me._Chave_des_J = Nothing
+           Me._DataCad_des_J = Nothing
+           Me._Nome_des_J = Nothing
+           Me._NumVerAPI_des_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, optional ByVal Operand as DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) as DAL.JoinCondition
             Dim Ret as DAL.JoinCondition

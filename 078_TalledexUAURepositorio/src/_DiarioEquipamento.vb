@@ -1880,11 +1880,30 @@ Public MustInherit Class _DiarioEquipamento
 		End Sub
 
 		''' <summary>
-		''' Only the dictionary in the JoinParameter is cleared. The cached condition fields of this
-		''' JoinClause instance are not reset here.
+		''' Clears the dictionary in the JoinParameter and sets the cached condition fields of this
+		''' JoinClause instance back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumPatEqu_DiaEqu_J = Nothing
+			Me._NumSeq_DiaEqu_J = Nothing
+			Me._DataSaida_DiaEqu_J = Nothing
+			Me._HorimetroSaida_DiaEqu_J = Nothing
+			Me._DataRetorno_DiaEqu_J = Nothing
+			Me._HorimetroRetorno_DiaEqu_J = Nothing
+			Me._Origem_DiaEqu_J = Nothing
+			Me._Destino_DiaEqu_J = Nothing
+			Me._DescServ_DiaEqu_J = Nothing
+			Me._CodOperador_DiaEqu_J = Nothing
+			Me._UsrCad_DiaEqu_J = Nothing
+			Me._DataCad_DiaEqu_J = Nothing
+			Me._UsrAlt_DiaEqu_J = Nothing
+			Me._DataAlt_DiaEqu_J = Nothing
+			Me._AprovDesap_DiaEqu_J = Nothing
+			Me._UsrAprov_DiaEqu_J = Nothing
+			Me._DataAprov_DiaEqu_J = Nothing
+			Me._EmpObrLotacao_DiaEqu_J = Nothing
+			Me._CodObrLotacao_DiaEqu_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

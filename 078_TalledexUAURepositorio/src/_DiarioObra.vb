@@ -951,6 +951,13 @@ Public MustInherit Class _DiarioObra
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Obra_dob_J = Nothing
+			_Empresa_dob_J = Nothing
+			_Data_dob_J = Nothing
+			_Anexos_dob_J = Nothing
+			_UsrCad_dob_J = Nothing
+			_Status_dob_J = Nothing
+			_Num_dob_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

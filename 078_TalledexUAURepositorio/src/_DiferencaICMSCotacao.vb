@@ -1306,6 +1306,15 @@ MustInherit Public Class _DiferencaICMSCotacao
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_dic_J = Nothing
+            _NumCot_dic_J = Nothing
+            _CodIns_dic_J = Nothing
+            _CondPag_dic_J = Nothing
+            _CodForn_dic_J = Nothing
+            _CodNacao_dic_J = Nothing
+            _DescUF_dic_J = Nothing
+            _PorcDifICMS_dic_J = Nothing
+            _ValorDifICMS_dic_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = DAL.WhereParameter.Operand.Equal ) As JoinCondition

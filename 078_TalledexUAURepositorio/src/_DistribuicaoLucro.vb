@@ -1838,6 +1838,20 @@ Public MustInherit Class _DistribuicaoLucro
 		Protected Sub ClearJoinConditions()
 		
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_dl_J = Nothing
+			Me._TipoContrato_dl_J = Nothing
+			Me._Empresa_dl_J = Nothing
+			Me._Obra_dl_J = Nothing
+			Me._ItemProc_dl_J = Nothing
+			Me._ItemSI_dl_J = Nothing
+			Me._HistProcPag_dl_J = Nothing
+			Me._HistTransf_dl_J = Nothing
+			Me._UsrCad_dl_J = Nothing
+			Me._DataCad_dl_J = Nothing
+			Me._CapDebito_dl_J = Nothing
+			Me._CategMovFin_dl_J = Nothing
+			Me._NumContratoEspecial_dl_J = Nothing
+			Me._GerarDocFiscalAutomatico_dl_J = Nothing
 			
 		End Sub
 		

@@ -565,6 +565,8 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCap
         
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Iddlc_dlccp_J = Nothing
+            _Cap_dlccp_J = Nothing
         End Sub
         
 

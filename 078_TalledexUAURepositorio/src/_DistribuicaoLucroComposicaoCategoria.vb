@@ -755,6 +755,8 @@ Public MustInherit Class _DistribuicaoLucroComposicaoCategoria
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Iddlc_dlcc_J = Nothing
+			Me._CategMovFin_dlcc_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

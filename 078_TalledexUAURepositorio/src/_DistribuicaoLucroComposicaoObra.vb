@@ -637,6 +637,9 @@ End Class
 
        Protected Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._Iddlc_dlco_J = Nothing
+           Me._Empresa_dlco_J = Nothing
+           Me._Obra_dlco_J = Nothing
        End Sub
 
        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -364,6 +364,11 @@ Public MustInherit Class _DistribuicaoLucroComposicaoSocio : Inherits SqlClientE
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            Id_dlcs_J = Nothing
+            Iddlc_dlcs_J = Nothing
+            EmpresaSocio_dlcs_J = Nothing
+            CodPesSocio_dlcs_J = Nothing
+            PercentualSocio_dlcs_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

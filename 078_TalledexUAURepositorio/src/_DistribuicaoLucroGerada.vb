@@ -890,6 +890,15 @@ Public MustInherit Class _DistribuicaoLucroGerada
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_dlg_J = Nothing
+			_Iddl_dlg_J = Nothing
+			_UsrCad_dlg_J = Nothing
+			_DataCad_dlg_J = Nothing
+			_UsrAprov_dlg_J = Nothing
+			_DataAprov_dlg_J = Nothing
+			_DataDistribuicao_dlg_J = Nothing
+			_DataInicioApuracao_dlg_J = Nothing
+			_DataFinalApurcao_dlg_J = Nothing
 		End Sub
 		
 		''' <summary>

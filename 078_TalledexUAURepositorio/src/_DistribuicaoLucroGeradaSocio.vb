@@ -2422,12 +2422,35 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocio
 
         ''' <summary>
         ''' Removes every condition of the join, including those created through the column
-        ''' properties. The cached JoinCondition fields of this wrapper are not cleared, so its
-        ''' column properties keep returning the removed objects. TearOff reads look in the
+        ''' properties. The cached JoinCondition fields of this wrapper are also set back to
+        ''' Nothing, so its column properties use TearOff again. TearOff reads look in the
         ''' JoinParameter and add fresh ones.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Id_dlgs_J = Nothing
+            _Iddlg_dlgs_J = Nothing
+            _CodPes_dlgs_J = Nothing
+            _Empresa_dlgs_J = Nothing
+            _GeraProcesso_dlgs_J = Nothing
+            _ValorReceita_dlgs_J = Nothing
+            _PercReceita_dlgs_J = Nothing
+            _ValorReceitaLiq_dlgs_J = Nothing
+            _ValorDespesa_dlgs_J = Nothing
+            _PercDespesa_dlgs_J = Nothing
+            _ValorDespesaLiq_dlgs_J = Nothing
+            _TipoPgto_dlgs_J = Nothing
+            _StatusPgto_dlgs_J = Nothing
+            _ObraCreditoTranfBco_dlgs_J = Nothing
+            _CapCredito_dlgs_J = Nothing
+            _ValorDespesaSocio_dlgs_J = Nothing
+            _ObraInsumo_dlgs_J = Nothing
+            _ItemProcesso_dlgs_J = Nothing
+            _InsumoPlanejado_dlgs_J = Nothing
+            _Produto_dlgs_J = Nothing
+            _Contrato_dlgs_J = Nothing
+            _Item_dlgs_J = Nothing
+            _Comp_dlgs_J = Nothing
         End Sub
 
         ''' <summary>

@@ -873,6 +873,10 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocioProcPgto
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_dlgsp_J = Nothing
+            Me._Empresa_dlgsp_J = Nothing
+            Me._Obra_dlgsp_J = Nothing
+            Me._NumProc_dlgsp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1381,6 +1381,12 @@ End sub
 
 Protected sub ClearJoinConditions()
 	Me._joinparameter.JoinConditions.Clear()
+	Me._Id_dlgst_J = Nothing
+	Me._EmpresaTb_dlgst_J = Nothing
+	Me._NumDocTb_dlgst_J = Nothing
+	Me._DataTb_dlgst_J = Nothing
+	Me._BcoDebTb_dlgst_J = Nothing
+	Me._ContaDebTb_dlgst_J = Nothing
 End sub
 
 Public function AddJoinCondition( ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

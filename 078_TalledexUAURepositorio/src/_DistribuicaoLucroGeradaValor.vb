@@ -472,6 +472,12 @@ Public MustInherit Class _DistribuicaoLucroGeradaValor
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_dlgv_J = Nothing
+			Me._Iddlg_dlgv_J = Nothing
+			Me._Composicao_dlgv_J = Nothing
+			Me._TipoValor_dlgv_J = Nothing
+			Me._Valor_dlgv_J = Nothing
+			Me._Descricao_dlgv_J = Nothing
 		End Sub
 		
 		''' <summary>

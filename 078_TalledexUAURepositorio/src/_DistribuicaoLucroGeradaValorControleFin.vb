@@ -1259,6 +1259,16 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorControleFin
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_dlgvc_J = Nothing
+			_Iddlgv_dlgvc_J = Nothing
+			_Empresa_dlgvc_J = Nothing
+			_Banco_dlgvc_J = Nothing
+			_Conta_dlgvc_J = Nothing
+			_NumEs_dlgvc_J = Nothing
+			_EntSai_dlgvc_J = Nothing
+			_Obra_dlgvc_J = Nothing
+			_DataEs_dlgvc_J = Nothing
+			_Valor_dlgvc_J = Nothing
 		End Sub
 
 		''' <summary>

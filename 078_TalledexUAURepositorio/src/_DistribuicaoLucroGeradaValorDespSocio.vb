@@ -1056,6 +1056,12 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorDespSocio
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_dlgvd_J = Nothing
+            Me._Iddlgv_dlgvd_J = Nothing
+            Me._EmpresaSocio_dlgvd_J = Nothing
+            Me._CodPesSocio_dlgvd_J = Nothing
+            Me._PercentualSocio_dlgvd_J = Nothing
+            Me._Valor_dlgvd_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -781,6 +781,17 @@ End Class
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Id_dlgvd_J = Nothing
+		_Iddlgv_dlgvd_J = Nothing
+		_Empresa_dlgvd_J = Nothing
+		_Obra_dlgvd_J = Nothing
+		_NumVend_dlgvd_J = Nothing
+		_NumVhist_dlgvd_J = Nothing
+		_Num_dlgvd_J = Nothing
+		_DataDistrato_dlgvd_J = Nothing
+		_ValTotDistrato_dlgvd_J = Nothing
+		_Banco_dlgvd_J = Nothing
+		_Conta_dlgvd_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.equal) As JoinCondition

@@ -1224,6 +1224,16 @@ End Property
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_dlgvp_J = Nothing
+			_Iddlgv_dlgvp_J = Nothing
+			_Empresa_dlgvp_J = Nothing
+			_Obra_dlgvp_J = Nothing
+			_Num_dlgvp_J = Nothing
+			_NumParc_dlgvp_J = Nothing
+			_DataPgto_dlgvp_J = Nothing
+			_Valor_dlgvp_J = Nothing
+			_Banco_dlgvp_J = Nothing
+			_Conta_dlgvp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, _

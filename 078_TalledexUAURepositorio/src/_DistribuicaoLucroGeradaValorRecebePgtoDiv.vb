@@ -2065,6 +2065,21 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorRecebePgtoDiv
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_dlgvr_J = Nothing
+			_Iddlgv_dlgvr_J = Nothing
+			_Empresa_dlgvr_J = Nothing
+			_Obra_dlgvr_J = Nothing
+			_NumVend_dlgvr_J = Nothing
+			_NumParc_dlgvr_J = Nothing
+			_NumParcGer_dlgvr_J = Nothing
+			_Tipo_dlgvr_J = Nothing
+			_NumReceb_dlgvr_J = Nothing
+			_TipoRpg_dlgvr_J = Nothing
+			_NumCont_dlgvr_J = Nothing
+			_DataReceita_dlgvr_J = Nothing
+			_PercentValor_dlgvr_J = Nothing
+			_Banco_dlgvr_J = Nothing
+			_Conta_dlgvr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

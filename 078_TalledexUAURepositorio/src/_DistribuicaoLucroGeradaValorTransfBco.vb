@@ -1623,6 +1623,19 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorTransfBco
             ' Empties this join's condition dictionary, so the next read of a column property
             ' creates its condition again.
             _joinparameter.JoinConditions.Clear()
+            _Id_dlgvt_J = Nothing
+            _Iddlgv_dlgvt_J = Nothing
+            _Empresa_dlgvt_J = Nothing
+            _ContaDeb_dlgvt_J = Nothing
+            _BcoDeb_dlgvt_J = Nothing
+            _ObraDeb_dlgvt_J = Nothing
+            _EmpresaCred_dlgvt_J = Nothing
+            _BcoCred_dlgvt_J = Nothing
+            _ContaCred_dlgvt_J = Nothing
+            _ObraCred_dlgvt_J = Nothing
+            _NumDoc_dlgvt_J = Nothing
+            _Data_dlgvt_J = Nothing
+            _Valor_dlgvt_J = Nothing
         End Sub
 
         ''' <summary>Adiciona uma condição de junção para a um determinado atributo nesta tabela</summary>

@@ -441,6 +441,11 @@ Public MustInherit Class _Divulgacao
     
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_dvg_J = Nothing
+            Me._Descr_dvg_J = Nothing
+            Me._Login_dvg_J = Nothing
+            Me._DtCad_dvg_J = Nothing
+            Me._AtInat_dvg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -632,6 +632,13 @@ Public MustInherit Class _DocumentoCampoFormato
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumEtc_dcf_J = Nothing
+			Me._NumCons_dcf_J = Nothing
+			Me._NumEcg_dcf_J = Nothing
+			Me._Campo_dcf_J = Nothing
+			Me._Formatacao_dcf_J = Nothing
+			Me._IntExtCons_dcf_J = Nothing
+			Me._IntExtEstrut_dcf_J = Nothing
 		End Sub
 
 #Region "Join Conditions"

@@ -1620,6 +1620,19 @@ Public MustInherit Class _DocumentoParametro
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumEtc_dpr_J = Nothing
+            Me._Parametro_dpr_J = Nothing
+            Me._NumCons_dpr_J = Nothing
+            Me._NumEcg_dpr_J = Nothing
+            Me._Tipo_dpr_J = Nothing
+            Me._Descr_dpr_J = Nothing
+            Me._ValorDef_dpr_J = Nothing
+            Me._Origem_dpr_J = Nothing
+            Me._IntExtCons_dpr_J = Nothing
+            Me._IntExtEstrut_dpr_J = Nothing
+            Me._ConsParam_dpr_J = Nothing
+            Me._Restrito_dpr_J = Nothing
+            Me._MultiSelecao_dpr_J = Nothing
         End Sub
 
         ''' <summary>

@@ -897,6 +897,12 @@ Public MustInherit Class _DocumentoTexto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumEtc_dtx_J = Nothing
+			Me._NumCons_dtx_J = Nothing
+			Me._NumEcg_dtx_J = Nothing
+			Me._Texto_dtx_J = Nothing
+			Me._IntExtCons_dtx_J = Nothing
+			Me._IntExtEstrut_dtx_J = Nothing
 		End Sub
 
 

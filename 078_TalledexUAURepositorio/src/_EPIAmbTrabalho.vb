@@ -1172,11 +1172,23 @@ Public MustInherit Class _EPIAmbTrabalho
 			End Sub	            	
 
 	        ''' <summary>
-	        ''' Clears the conditions held by the JoinParameter only. The cached _J fields of
-	        ''' this JoinClause keep their references.
+	        ''' Clears the conditions held by the JoinParameter and sets the cached _J fields
+	        ''' of this JoinClause back to Nothing.
 	        ''' </summary>
 	        Protected Sub ClearJoinConditions()
 	            Me._joinparameter.JoinConditions.Clear()
+	            Me._CodAmbTr_epiAmbTrab_J = Nothing
+	            Me._CodTes_epiAmbTrab_J = Nothing
+	            Me._TipoTabTes_epiAmbTrab_J = Nothing
+	            Me._CodEqiProtec_epiAmbTrab_J = Nothing
+	            Me._EficaciaEpi_epiAmbTrab_J = Nothing
+	            Me._MedProtecao_epiAmbTrab_J = Nothing
+	            Me._CondFuncto_epiAmbTrab_J = Nothing
+	            Me._PrzValid_epiAmbTrab_J = Nothing
+	            Me._PeriodicTroca_epiAmbTrab_J = Nothing
+	            Me._Higienizacao_epiAmbTrab_J = Nothing
+	            Me._DataAlt_epiAmbTrab_J = Nothing
+	            Me._UsrAlt_epiAmbTrab_J = Nothing
 	        End Sub
             
             ''' <summary>

@@ -2342,8 +2342,24 @@ Public MustInherit Class _Edificio
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			' This clears the conditions held by the JoinParameter. The conditions cached in
-			' the _J fields of this instance are not cleared.
+			' the _J fields of this instance are set back to Nothing too.
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_edf_J = Nothing
+			Me._Desc_edf_J = Nothing
+			Me._UsrCad_edf_J = Nothing
+			Me._DataCad_edf_J = Nothing
+			Me._DataConst_edf_J = Nothing
+			Me._Andares_edf_J = Nothing
+			Me._Apartamentos_edf_J = Nothing
+			Me._Anexos_edf_J = Nothing
+			Me._Elevador_edf_J = Nothing
+			Me._Sindico_edf_J = Nothing
+			Me._CondAntecipado_edf_J = Nothing
+			Me._DiaVencCond_edf_J = Nothing
+			Me._NumBrrLogBrr_edf_J = Nothing
+			Me._NumLogrLogBrr_edf_J = Nothing
+			Me._ComplEnd_edf_J = Nothing
+			Me._ReferEnd_edf_J = Nothing
 		End Sub
 
 		''' <summary>

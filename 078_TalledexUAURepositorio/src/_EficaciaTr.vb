@@ -854,6 +854,18 @@ Public MustInherit Class _EficaciaTr
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_Efic_J = Nothing
+            Me._NumSolTre_Efic_J = Nothing
+            Me._DataAvEfic_Efic_J = Nothing
+            Me._Caminho_Efic_J = Nothing
+            Me._Procede_Efic_J = Nothing
+            Me._Responsavel_Efic_J = Nothing
+            Me._Obs_Efic_J = Nothing
+            Me._UsrCad_Efic_J = Nothing
+            Me._DataCad_Efic_J = Nothing
+            Me._UsrPrev_Efic_J = Nothing
+            Me._DataPrev_Efic_J = Nothing
+            Me._Anexos_Efic_J = Nothing
         End Sub
 		
 		''' <summary>

@@ -1655,6 +1655,15 @@ Public MustInherit Class _EmailCorporativo
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmailRemetente_EmailCorp_J = Nothing
+			Me._ServidorSMTP_EmailCorp_J = Nothing
+			Me._NomeRemetente_EmailCorp_J = Nothing
+			Me._UsuarioSMTP_EmailCorp_J = Nothing
+			Me._SenhaSMTP_EmailCorp_J = Nothing
+			Me._DataAlt_EmailCorp_J = Nothing
+			Me._UsrAlt_EmailCorp_J = Nothing
+			Me._TipoEnvio_EmailCorp_J = Nothing
+			Me._Token_EmailCorp_J = Nothing
 		End Sub
 		
 		''' <summary>

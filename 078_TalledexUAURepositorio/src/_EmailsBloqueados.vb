@@ -362,6 +362,10 @@ Public MustInherit Class _EmailsBloqueados
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_emb_J = Nothing
+            _Email_emb_J = Nothing
+            _Log_emb_J = Nothing
+            _DataCriacao_emb_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _EmailsBloqueados.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

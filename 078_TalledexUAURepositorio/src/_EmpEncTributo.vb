@@ -942,6 +942,10 @@ ByVal Empresa_EncTri As Int16, ByVal NumEnc_EncTri As Int32, ByVal NumTri_EncTri
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_EncTri_J = Nothing
+            Me._NumEnc_EncTri_J = Nothing
+            Me._NumTri_EncTri_J = Nothing
+            Me._Tipo_EncTri_J = Nothing
 
         End Sub
 

@@ -530,6 +530,35 @@ Partial Public MustInherit Class _EmpFiscal
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_efisc_J = Nothing
+            _RegTributario_efisc_J = Nothing
+            _IdentificadorSCP_efisc_J = Nothing
+            _TipoEscrituracao_efisc_J = Nothing
+            _BuscaReceitaSPED_efisc_J = Nothing
+            _ReceitaValFuturoSPED_efisc_J = Nothing
+            _CodigoArb_efisc_J = Nothing
+            _CodigoCMC_efisc_J = Nothing
+            _NumApiEntrada_efisc_J = Nothing
+            _NumApiSaida_efisc_J = Nothing
+            _PorcCreditoSimplesNacional_efisc_J = Nothing
+            _IndObrigatoriedadeECD_efisc_J = Nothing
+            _EnviarEFDReinf_efisc_J = Nothing
+            _DataInicioValidadeReinf_efisc_J = Nothing
+            _TipoAmbienteReinf_efisc_J = Nothing
+            _ContabilizaPagadora_efisc_J = Nothing
+            _TipoContribuinteICMS_efisc_J = Nothing
+            _NumApiEntradaServ_efisc_J = Nothing
+            _NumApiSaidaServ_efisc_J = Nothing
+            _SerieNFSaidaServ_efisc_J = Nothing
+            _CriarDocFiscalProcApuracao_efisc_J = Nothing
+            _EspecieDocFiscalProcApuracao_efisc_J = Nothing
+            _GerarGuiaTributoApuracao_efisc_J = Nothing
+            _ParcelarPagamentoApuracao_efisc_J = Nothing
+            _QtdeParcelasPgtoApuracao_efisc_J = Nothing
+            _ValorMinimoPgtoApuracao_efisc_J = Nothing
+            _SerieNFEntradaServ_efisc_J = Nothing
+            _ValorMinimoPgtoRET_efisc_J = Nothing
+            _CalculoICMSDesonerado_efisc_J = Nothing
         End Sub
 
         ''' <summary>

@@ -541,6 +541,10 @@ Public MustInherit Class _EmpFiscalCTe
 
         Protected Sub ClearJoinConditions ()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_ecte_J = Nothing
+            Me._NumeroNSU_ecte_J = Nothing
+            Me._ChaveCTe_ecte_J = Nothing
+            Me._ArquivoXML_ecte_J = Nothing
         End Sub
 		
         ''' <summary>

@@ -402,6 +402,13 @@ Public MustInherit Class _EmpFiscalICMS
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_efisc_J = Nothing
+            _Data_efisc_J = Nothing
+            _ContribuinteICMS_efisc_J = Nothing
+            _PossuiBeneficioICMS_efisc_J = Nothing
+            _AliquotaICMSFixa_efisc_J = Nothing
+            _UsrCad_efisc_J = Nothing
+            _DataCad_efisc_J = Nothing
         End Sub
 
         ''' <summary>

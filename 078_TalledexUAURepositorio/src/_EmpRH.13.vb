@@ -94,8 +94,8 @@ Partial Public MustInherit Class _EmpRH
     Partial Public Class JoinClause
         ''' <summary>
         ''' There is one cache slot per employer column. Nothing means the matching property has
-        ''' not been read yet on this JoinClause. Once filled, a slot is never reset by this
-        ''' class, not even by ClearJoinConditions.
+        ''' not been read yet on this JoinClause. Once filled, a slot is reset only by
+        ''' ClearJoinConditions.
         ''' </summary>
         Private _Empresa_erh_J As JoinCondition = Nothing
         Private _NatEst_erh_J As JoinCondition = Nothing
@@ -217,12 +217,81 @@ Partial Public MustInherit Class _EmpRH
             Me._joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' Only the JoinParameter's dictionary is emptied. The per-column fields above keep the
-        ''' conditions they already hold. A column property read after this call returns that
-        ''' cached object and does not go back through the TearOff.
+        ''' The JoinParameter's dictionary is emptied and the per-column fields above are set
+        ''' back to Nothing. A column property read after this call goes through the TearOff
+        ''' again and registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_erh_J = Nothing
+            Me._NatEst_erh_J = Nothing
+            Me._AtvEco_erh_J = Nothing
+            Me._CnaeFisc_erh_J = Nothing
+            Me._CodGPS_erh_J = Nothing
+            Me._CodFPAS_erh_J = Nothing
+            Me._CodTerc_erh_J = Nothing
+            Me._CodFGTS_erh_J = Nothing
+            Me._DtEncAtv_erh_J = Nothing
+            Me._PorcFGTS_erh_J = Nothing
+            Me._PorcEmp_erh_J = Nothing
+            Me._PorcSEBRAE_erh_J = Nothing
+            Me._PorcFAEREA_erh_J = Nothing
+            Me._PorcDPC_erh_J = Nothing
+            Me._PorcINCRA_erh_J = Nothing
+            Me._PorcSESI_erh_J = Nothing
+            Me._PorcSESC_erh_J = Nothing
+            Me._PorcSEST_erh_J = Nothing
+            Me._PorcSENAR_erh_J = Nothing
+            Me._PorcSENAI_erh_J = Nothing
+            Me._PorcSENAC_erh_J = Nothing
+            Me._PorcSENAT_erh_J = Nothing
+            Me._PorcEDUC_erh_J = Nothing
+            Me._PorcSESCOOP_erh_J = Nothing
+            Me._PartcPAT_erh_J = Nothing
+            Me._NumeroBancoFGTS_erh_J = Nothing
+            Me._ContaBancoFGTS_erh_J = Nothing
+            Me._BancoFGTS_erh_J = Nothing
+            Me._AgenciaFGTS_erh_J = Nothing
+            Me._PorcOutros_erh_J = Nothing
+            Me._PisPasep_erh_J = Nothing
+            Me._PorteEmp_erh_J = Nothing
+            Me._CodPesResp_erh_J = Nothing
+            Me._CodPesDir_erh_J = Nothing
+            Me._PorcTerc_erh_J = Nothing
+            Me._PorcSAT_erh_J = Nothing
+            Me._CodEmpRE_erh_J = Nothing
+            Me._CodEmpSeqRE_erh_J = Nothing
+            Me._MesComercial_erh_J = Nothing
+            Me._PorcINSSEmp_erh_J = Nothing
+            Me._MatINSS_erh_J = Nothing
+            Me._PorcMultaFGTS_erh_J = Nothing
+            Me._CodNatJur_erh_J = Nothing
+            Me._CodAtvEco_erh_J = Nothing
+            Me._EmpresaMatriz_erh_J = Nothing
+            Me._Tipo_erh_J = Nothing
+            Me._TipoContabil_erh_J = Nothing
+            Me._NomeAgFGTS_erh_J = Nothing
+            Me._NumEndFGTS_erh_J = Nothing
+            Me._NumBrrFGTS_erh_J = Nothing
+            Me._NumLogrFGTS_erh_J = Nothing
+            Me._NatDeclarante_erh_J = Nothing
+            Me._CodPesRespFolha_erh_J = Nothing
+            Me._CentralizarFGTS_erh_J = Nothing
+            Me._DataMesFolha_erh_J = Nothing
+            Me._DataUltMes_erh_J = Nothing
+            Me._UsrAprovMesFolha_erh_J = Nothing
+            Me._DataAprovMesFolha_erh_J = Nothing
+            Me._PorcFAP_erh_J = Nothing
+            Me._NumProcFAP_erh_J = Nothing
+            Me._NumProcRAT_erh_J = Nothing
+            Me._CodTercsSusp_erh_J = Nothing
+            Me._IndContribuicao_erh_J = Nothing
+            Me._TipoLotacaoTrib_erh_J = Nothing
+            Me._DtProducaoeSocial_erh_J = Nothing
+            Me._EnviarESocial_erh_J = Nothing
+            Me._TipoAmbienteES_erh_J = Nothing
+            Me._DataInicio_erh_J = Nothing
+            Me._PorcContribSocialFGTS_erh_J = Nothing
         End Sub
 
         ''' <summary>
@@ -877,7 +946,7 @@ Partial Public MustInherit Class _EmpRH
 #Region "DataMesFolha_erh (OneToOne)"
         ''' <summary>
         ''' The payroll month columns below are cached the same way as the rest. After
-        ''' ClearJoinConditions they keep returning the earlier condition object.
+        ''' ClearJoinConditions they go through the TearOff again.
         ''' </summary>
         Public ReadOnly Property DataMesFolha_erh() As JoinCondition
             Get

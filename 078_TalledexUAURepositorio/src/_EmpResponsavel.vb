@@ -1878,6 +1878,20 @@ cmd)
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_epr_J = Nothing
+            _CodPes_epr_J = Nothing
+            _CodCargo_epr_J = Nothing
+            _ImprimeAssinatura_epr_J = Nothing
+            _RespPrincipal_epr_J = Nothing
+            _UsrCad_epr_J = Nothing
+            _DataCad_epr_J = Nothing
+            _CodQualifAssinante_epr_J = Nothing
+            _ContadorResponsavel_epr_J = Nothing
+            _SignatarioSped_epr_J = Nothing
+            _RespContatoESocial_epr_J = Nothing
+            _RespInformacoesESocial_epr_J = Nothing
+            _EncarregadoLgpd_epr_J = Nothing
+            _RespRegistroRecebiveis_epr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause _

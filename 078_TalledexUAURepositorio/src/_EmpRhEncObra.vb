@@ -1990,6 +1990,25 @@ Public MustInherit Class _EmpRhEncObra
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_Enc_J = Nothing
+			Me._EmpProcLot_Enc_J = Nothing
+			Me._ObraProcLot_Enc_J = Nothing
+			Me._EmpMesFech_Enc_J = Nothing
+			Me._DataFolhaMesFech_Enc_J = Nothing
+			Me._TipoEnc_Enc_J = Nothing
+			Me._TipoFolha_Enc_J = Nothing
+			Me._TipoObra_Enc_J = Nothing
+			Me._ValorTotal_Enc_J = Nothing
+			Me._ValorAPagar_Enc_J = Nothing
+			Me._NumProc_Enc_J = Nothing
+			Me._DataCad_Enc_J = Nothing
+			Me._UsrCad_Enc_J = Nothing
+			Me._Excluido_Enc_J = Nothing
+			Me._DataExclusao_Enc_J = Nothing
+			Me._UsrExclusao_Enc_J = Nothing
+			Me._EmpPagadora_Enc_J = Nothing
+			Me._ObraPagadora_Enc_J = Nothing
+			Me._Ident_Enc_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -509,9 +509,9 @@ Partial Public MustInherit Class _EmpresaESocial
 		Public ReadOnly Property CodClasTributaria_empes() As Talledex.UAU.DAL.JoinCondition
 			Get
 				' The result is cached in a field of this JoinClause. After the first read,
-				' the tear-off is never consulted again for this column. If the condition
-				' stored in the underlying clause is later replaced, this property still
-				' returns the first object it got.
+				' the tear-off is not consulted again until ClearJoinConditions resets it.
+				' If the condition stored in the underlying clause is otherwise replaced,
+				' this property still returns the first object it got.
 				If Me._CodClasTributaria_empes_J Is Nothing Then
 					' The tear-off either finds the condition already registered for this
 					' column or creates and registers it. So the first read here can add an
@@ -533,7 +533,7 @@ Partial Public MustInherit Class _EmpresaESocial
 			Get
 				' The cache is filled only while the field is Nothing. It never goes back to
 				' Nothing inside this property, so the tear-off is reached at most once per
-				' JoinClause.
+				' JoinClause between calls to ClearJoinConditions.
 				If Me._TipoClasTributaria_empes_J Is Nothing Then
 					Me._TipoClasTributaria_empes_J = TearOff.TipoClasTributaria_empes
 				End If

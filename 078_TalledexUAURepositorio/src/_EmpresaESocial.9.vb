@@ -550,12 +550,60 @@ Partial Public MustInherit Class _EmpresaESocial
 
 
         ''' <summary>
-        ''' This empties only the join parameter's condition collection. The per-column fields
-        ''' below (_Empresa_empes_J and the rest) are not reset here, so a property read after
-        ''' this call still returns the condition it cached before.
+        ''' This empties the join parameter's condition collection. The per-column fields
+        ''' below (_Empresa_empes_J and the rest) are also set back to Nothing, so a property
+        ''' read after this call registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_empes_J = Nothing
+            _CodSoftwareHouse_empes_J = Nothing
+            _CodClasTributaria_empes_J = Nothing
+            _TipoClasTributaria_empes_J = Nothing
+            _IndCooperativa_empes_J = Nothing
+            _IndConstrutora_empes_J = Nothing
+            _IndDadosIsencao_empes_J = Nothing
+            _SiglaMinisterio_empes_J = Nothing
+            _NumCertificado_empes_J = Nothing
+            _DataEmissaoCert_empes_J = Nothing
+            _DataVenctoCert_empes_J = Nothing
+            _NumProtRenovacao_empes_J = Nothing
+            _DataProtRenovacao_empes_J = Nothing
+            _DataDOU_empes_J = Nothing
+            _NumPagDOU_empes_J = Nothing
+            _IndInfoFGTS_empes_J = Nothing
+            _FinanciamentoFGTS_empes_J = Nothing
+            _DebitoAutomatico_empes_J = Nothing
+            _AvisoSMS_empes_J = Nothing
+            _AgendaRecolhimento_empes_J = Nothing
+            _DataAlt_empes_J = Nothing
+            _UsrAlt_empes_J = Nothing
+            _IndAcordoIsencaoMulta_empes_J = Nothing
+            _InfoComplementares_empes_J = Nothing
+            _IndSocioOstensivo_empes_J = Nothing
+            _IndSituacaoEspecial_empes_J = Nothing
+            _IndSitucaoPesFis_empes_J = Nothing
+            _ProcMenorAprendiz_empes_J = Nothing
+            _ProcJudTerceiro_empes_J = Nothing
+            _RegistroPonto_empes_J = Nothing
+            _IndContratoAprendiz_empes_J = Nothing
+            _IndEntidadeEducativa_empes_J = Nothing
+            _IndContDeficiencia_empes_J = Nothing
+            _IndTrabalhoTemporario_empes_J = Nothing
+            _NumRegTrabalhoTemporario_empes_J = Nothing
+            _NumProcDeficiencia_empes_J = Nothing
+            _IndContrSubstituida_empes_J = Nothing
+            _IndDesFolha_empes_J = Nothing
+            _DtInicioF1_empes_J = Nothing
+            _TipoAmbF1_empes_J = Nothing
+            _DtInicioF2_empes_J = Nothing
+            _TipoAmbF2_empes_J = Nothing
+            _DtInicioF3_empes_J = Nothing
+            _TipoAmbF3_empes_J = Nothing
+            _DtInicioF4_empes_J = Nothing
+            _TipoAmbF4_empes_J = Nothing
+            _DtSEFIPAlocacao_empes_J = Nothing
+            _IndOptRegEletron_empes_J = Nothing
         End Sub
 
         ''' <summary>
@@ -607,8 +655,8 @@ Partial Public MustInherit Class _EmpresaESocial
         Private _joinparameter As JoinParameter
         ''' <summary>
         ''' One cache field per column, each filled by its property on first read. Only
-        ''' ClearJoinConditions touches the shared collection; nothing shown here resets these
-        ''' fields.
+        ''' ClearJoinConditions touches the shared collection; it also sets these fields back
+        ''' to Nothing.
         ''' </summary>
         Private _Empresa_empes_J As JoinCondition  = Nothing
         Private _CodSoftwareHouse_empes_J As JoinCondition  = Nothing
@@ -663,9 +711,9 @@ Partial Public MustInherit Class _EmpresaESocial
             Get
                 If Me._Empresa_empes_J Is Nothing Then
                     ' The condition comes from the tear-off only on the first read and is
-                    ' cached afterwards. Later reads skip the tear-off, even after
-                    ' ClearJoinConditions. If the tear-off yields Nothing, the next read asks
-                    ' it again.
+                    ' cached afterwards. Later reads skip the tear-off until
+                    ' ClearJoinConditions resets the field. If the tear-off yields Nothing,
+                    ' the next read asks it again.
                     Me._Empresa_empes_J = me.TearOff.Empresa_empes 
                 End If
                 return Me._Empresa_empes_J 

@@ -1010,6 +1010,13 @@ Public MustInherit Class _EmpresaProcContabilProUAU
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_epcpu_J = Nothing
+            Me._Ano_epcpu_J = Nothing
+            Me._MesInicial_epcpu_J = Nothing
+            Me._MesFinal_epcpu_J = Nothing
+            Me._DataCad_epcpu_J = Nothing
+            Me._UsrCad_epcpu_J = Nothing
+            Me._Status_hpcp_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim JCon As JoinCondition

@@ -18,6 +18,43 @@ Partial Public MustInherit Class _Empresas
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_emp_J = Nothing
+            Me._Desc_emp_J = Nothing
+            Me._CGC_emp_J = Nothing
+            Me._IE_emp_J = Nothing
+            Me._Endereco_emp_J = Nothing
+            Me._Setor_emp_J = Nothing
+            Me._Cidade_emp_J = Nothing
+            Me._UF_emp_J = Nothing
+            Me._CEP_emp_J = Nothing
+            Me._Fone_emp_J = Nothing
+            Me._Fax_emp_J = Nothing
+            Me._RedIcms_emp_J = Nothing
+            Me._IpiIsenta_emp_J = Nothing
+            Me._AtInat_emp_J = Nothing
+            Me._CodEmPresaNet_emp_J = Nothing
+            Me._Anexos_Emp_J = Nothing
+            Me._InscrMunic_emp_J = Nothing
+            Me._EmpresaFolha_emp_J = Nothing
+            Me._NumCid_emp_J = Nothing
+            Me._Email_emp_J = Nothing
+            Me._TipoInsc_emp_J = Nothing
+            Me._NumEnd_emp_J = Nothing
+            Me._OptSimples_emp_J = Nothing
+            Me._QtdeSocio_Emp_J = Nothing
+            Me._DDDFone_Emp_J = Nothing
+            Me._DDDFax_Emp_J = Nothing
+            Me._IncetivadorCultural_emp_J = Nothing
+            Me._CodIdxCorrPat_Emp_J = Nothing
+            Me._CodIdxIndPat_Emp_J = Nothing
+            Me._DataSimples_emp_J = Nothing
+            Me._InsNIRE_emp_J = Nothing
+            Me._InsSuframa_emp_J = Nothing
+            Me._NumBrr_emp_J = Nothing
+            Me._NumLogr_emp_J = Nothing
+            Me._CodPesEmpresa_emp_J = Nothing
+            Me._CodGrupo_emp_J = Nothing
+            Me._NomeFantasia_emp_J = Nothing
         End Sub
 
         ''' <summary>

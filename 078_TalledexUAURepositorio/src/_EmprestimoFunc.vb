@@ -2234,11 +2234,31 @@ Public MustInherit Class _EmprestimoFunc
 #End Region
 
 		''' <summary>
-		''' Empties the JoinParameter's condition list. The _J fields of this wrapper keep the
-		''' references they already hold.
+		''' Empties the JoinParameter's condition list. The _J fields of this wrapper are set
+		''' back to Nothing as well.
 		''' </summary>
 		Protected Overloads Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_timo_J = Nothing
+			Me._NumCapRH_timo_J = Nothing
+			Me._CodProvDesc_timo_J = Nothing
+			Me._Valor_timo_J = Nothing
+			Me._ValorCobr_timo_J = Nothing
+			Me._QtdeParc_timo_J = Nothing
+			Me._ValorParc_timo_J = Nothing
+			Me._DataInicio_timo_J = Nothing
+			Me._DataFim_timo_J = Nothing
+			Me._DataCad_timo_J = Nothing
+			Me._UsrCad_timo_J = Nothing
+			Me._Anexos_timo_J = Nothing
+			Me._EmpresaProc_timo_J = Nothing
+			Me._NumProc_timo_J = Nothing
+			Me._ObraProc_timo_J = Nothing
+			Me._CodProvDescAcresc_timo_J = Nothing
+			Me._Tipo_timo_J = Nothing
+			Me._DataInicioParc_timo_J = Nothing
+			Me._InstitFinanceira_timo_J = Nothing
+			Me._NumContrato_timo_J = Nothing
 		End Sub
 
 		Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause,ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

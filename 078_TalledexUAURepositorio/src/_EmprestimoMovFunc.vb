@@ -767,6 +767,11 @@ Public MustInherit Class _EmprestimoMovFunc
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumEmprestimo_EmpFunc_J = Nothing
+            Me._NumCapRH_EmpFunc_J = Nothing
+            Me._CodProvDesc_EmpFunc_J = Nothing
+            Me._NumMovF_EmpFunc_J = Nothing
+            Me._ValorParc_EmpFunc_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As  UAUADODB.Parameter, _
                         Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

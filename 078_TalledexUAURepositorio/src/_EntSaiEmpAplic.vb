@@ -2872,6 +2872,35 @@ Public MustInherit Class _EntSaiEmpAplic
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_es_J = Nothing
+			Me._Banco_es_J = Nothing
+			Me._Conta_es_J = Nothing
+			Me._Num_es_J = Nothing
+			Me._EntSai_es_J = Nothing
+			Me._Obra_es_J = Nothing
+			Me._Data_es_J = Nothing
+			Me._Usuario_es_J = Nothing
+			Me._Valor_es_J = Nothing
+			Me._Natureza_es_J = Nothing
+			Me._Cap_es_J = Nothing
+			Me._MesPL_es_J = Nothing
+			Me._NumDoc_es_J = Nothing
+			Me._Emissao_es_J = Nothing
+			Me._HistLanc_es_J = Nothing
+			Me._CategMovFin_es_J = Nothing
+			Me._NumAplic_es_J = Nothing
+			Me._StatusAplic_es_J = Nothing
+			Me._NumSeq_es_J = Nothing
+			Me._Anexos_es_J = Nothing
+			Me._DataCad_es_J = Nothing
+			Me._LancManual_es_J = Nothing
+			Me._PossuiLink_es_J = Nothing
+			Me._DataExtratoAud_es_J = Nothing
+			Me._TipoControle_es_J = Nothing
+			Me._ClienteVenda_es_J = Nothing
+			Me._NumDev_es_J = Nothing
+			Me._ObraFisc_es_J = Nothing
+			Me._NumApi_es_J = Nothing
 		End Sub	
 		
 		''' <summary>

@@ -1132,6 +1132,13 @@ Public MustInherit Class _EntSaiEmpAplicDadosProcParam
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_esdpp_J = Nothing
+            _Banco_esdpp_J = Nothing
+            _Conta_esdpp_J = Nothing
+            _Num_esdpp_J = Nothing
+            _EntSai_esdpp_J = Nothing
+            _Obra_esdpp_J = Nothing
+            _NumProc_esdpp_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim strcol As String

@@ -1253,11 +1253,18 @@ Public MustInherit Class _EntSaiEmpAplicRecebePgto
 
         ''' <summary>
         ''' Clears every condition on the join, including those also reachable through the
-        ''' tear-off properties, whose cached fields here would still point at the removed
-        ''' objects.
+        ''' tear-off properties, whose cached fields here are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_esrp_J = Nothing
+            Me._Banco_esrp_J = Nothing
+            Me._Conta_esrp_J = Nothing
+            Me._Num_esrp_J = Nothing
+            Me._EntSai_esrp_J = Nothing
+            Me._NumReceb_esrp_J = Nothing
+            Me._TipoRpg_esrp_J = Nothing
+            Me._NumContRpg_esrp_J = Nothing
         End Sub
 
         ''' <summary>

@@ -778,6 +778,12 @@ Public MustInherit Class _EntidadeEducativa
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodPes_educ_J = Nothing
+            Me._DataAlt_educ_J = Nothing
+            Me._UsrAlt_educ_J = Nothing
+            Me._Anexos_educ_J = Nothing
+            Me._NumEst_educ_J = Nothing
+            Me._Numero_educ_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as Parameter, ByVal Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal  ) As JoinCondition

@@ -844,11 +844,23 @@ Public MustInherit Class _Entrada
         End Sub
 
         ''' <summary>
-        ''' Clears only the join parameter's conditions. The cached _J fields of this instance
-        ''' still hold the old condition objects.
+        ''' Clears the join parameter's conditions and sets the cached _J fields of this
+        ''' instance back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ent_J = Nothing
+            _NumEnt_ent_J = Nothing
+            _Obra_ent_J = Nothing
+            _Ins_ent_J = Nothing
+            _NumProc_ent_J = Nothing
+            _NumOC_ent_J = Nothing
+            _NumCot_ent_J = Nothing
+            _ControlaEst_ent_J = Nothing
+            _Qtde_ent_J = Nothing
+            _ValPrecoUnit_ent_J = Nothing
+            _DataCad_ent_J = Nothing
+            _UsrCad_ent_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -767,6 +767,15 @@ Public MustInherit Class _Entrega
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ent_J = Nothing
+            _NumCot_ent_J = Nothing
+            _CondPag_ent_J = Nothing
+            _CodForn_ent_J = Nothing
+            _Num_ent_J = Nothing
+            _TipoComent_ent_J = Nothing
+            _DataEntrega_ent_J = Nothing
+            _UsrCad_ent_J = Nothing
+            _DataCad_ent_J = Nothing
         End Sub
 		
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

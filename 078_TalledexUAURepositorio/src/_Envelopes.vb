@@ -1405,6 +1405,16 @@ Public MustInherit Class _Envelopes
 
         Protected Sub ClearJoinConditions()
            _joinparameter.JoinConditions.Clear         
+           _Num_env_J = Nothing
+           _NumInt_env_J = Nothing
+           _NumExterno_env_J = Nothing
+           _ParametrosExterno_env_J = Nothing
+           _Descricao_env_J = Nothing
+           _UsrCad_env_J = Nothing
+           _DataCad_env_J = Nothing
+           _UsrAlt_env_J = Nothing
+           _DataAlt_env_J = Nothing
+           _Status_env_J = Nothing
         End Sub
 
         Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.None) As JoinCondition

@@ -612,11 +612,17 @@ Partial Public MustInherit Class _EnvelopesAssinaturas
         End Sub
 
         ''' <summary>
-        ''' Clears only the JoinParameter's conditions. Any condition objects cached in the _X_J
-        ''' fields are not reset.
+        ''' Clears the JoinParameter's conditions and sets the condition objects cached in the
+        ''' _X_J fields back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_enva_J = Nothing
+            Me._NumEnvd_enva_J = Nothing
+            Me._Email_enva_J = Nothing
+            Me._Nome_enva_J = Nothing
+            Me._Status_enva_J = Nothing
+            Me._Ordem_enva_J = Nothing
         End Sub
 
         ''' <summary>

@@ -943,6 +943,12 @@ Public MustInherit Class _EnvelopesDocs
         ' Limpa a lista de condições de join da instância para este objeto
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_envd_J = Nothing
+            Me._NumEnv_envd_J = Nothing
+            Me._Nome_envd_J = Nothing
+            Me._Extensao_envd_J = Nothing
+            Me._Ordem_envd_J = Nothing
+            Me._ParametroExterno_envd_J = Nothing
         End Sub
 
 

@@ -828,6 +828,11 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Numero_Treina_J = Nothing
+			Me._CodigoPes_Treina_J = Nothing
+			Me._Obs_treina_J = Nothing
+			Me._Emp_treina_J = Nothing
+			Me._Anexos_Treina_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(Byval FromJoinClause As _EnvolvidosTreinamento.JoinClause, _

@@ -2085,11 +2085,28 @@ Public MustInherit Class _EpcEpiAmbTrabFunc
 
             ''' <summary>
             ''' This clears the dictionary of the shared JoinParameter, so the conditions are
-            ''' removed for every wrapper of this join. The _J fields of this wrapper still hold the
-            ''' removed conditions afterwards.
+            ''' removed for every wrapper of this join. The _J fields of this wrapper are set
+            ''' back to Nothing as well.
             ''' </summary>
             Protected Sub ClearJoinConditions()
                 Me._joinparameter.JoinConditions.Clear()
+                Me._Num_EpiEpcF_J = Nothing
+                Me._NumCapRH_EpiEpcF_J = Nothing
+                Me._NumExpRFun_EpiEpcF_J = Nothing
+                Me._NumAmbTrF_EpiEpcF_J = Nothing
+                Me._NumRiscAmb_EpiEpcF_J = Nothing
+                Me._CodEqiProtec_EpiEpcF_J = Nothing
+                Me._TipoEquip_EpiEpcF_J = Nothing
+                Me._DescEPC_EpiEpcF_J = Nothing
+                Me._EficEpc_EpiEpcF_J = Nothing
+                Me._EficEpi_EpiEpcF_J = Nothing
+                Me._MedProtecao_EpiEpcF_J = Nothing
+                Me._CondFuncto_EpiEpcF_J = Nothing
+                Me._PrzValid_EpiEpcF_J = Nothing
+                Me._PeriodicTroca_EpiEpcF_J = Nothing
+                Me._Higienizacao_EpiEpcF_J = Nothing
+                Me._DataAlt_EpiEpcF_J = Nothing
+                Me._UsrAlt_EpiEpcF_J = Nothing
             End Sub
 
             ''' <summary>

@@ -1149,6 +1149,20 @@ Public MustInherit Class _EquipProtecaoAmbTrab
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodAmbTr_epa_J = Nothing
+			Me._CodTes_epa_J = Nothing
+			Me._TipoTabTes_epa_J = Nothing
+			Me._CodObr_epa_J = Nothing
+			Me._EmpObr_epa_J = Nothing
+			Me._CodEqiProtec_epa_J = Nothing
+			Me._EficaciaEpi_epa_J = Nothing
+			Me._MedProtecao_epa_J = Nothing
+			Me._CondFuncto_epa_J = Nothing
+			Me._PrzValid_epa_J = Nothing
+			Me._PeriodicTroca_epa_J = Nothing
+			Me._Higienizacao_epa_J = Nothing
+			Me._UsrAlt_epa_J = Nothing
+			Me._DataAlt_epa_J = Nothing
 		End Sub
 
 		''' <summary>

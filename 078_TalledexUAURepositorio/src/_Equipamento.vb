@@ -1860,6 +1860,19 @@ Public MustInherit Class _Equipamento
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumPat_Equ_J = Nothing
+            _TipoControle_Equ_J = Nothing
+            _DataAlt_Equ_J = Nothing
+            _UsrAlt_Equ_J = Nothing
+            _Anexo_Equ_J = Nothing
+            _AnoFab_Equ_J = Nothing
+            _ModFab_Equ_J = Nothing
+            _Placa_Equ_J = Nothing
+            _NumSerieChassi_Equ_J = Nothing
+            _Renavan_Equ_J = Nothing
+            _CodCatEqu_Equ_J = Nothing
+            _CodCorEqu_Equ_J = Nothing
+            _CapacTanque_Equ_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

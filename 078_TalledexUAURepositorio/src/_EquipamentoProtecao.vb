@@ -1120,6 +1120,14 @@ Public MustInherit Class _EquipamentoProtecao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me.JCClass_CodEqiProtec_ep = Nothing
+            Me.JCClass_CertAprov_ep = Nothing
+            Me.JCClass_CertRegFab_ep = Nothing
+            Me.JCClass_UsoEquip_ep = Nothing
+            Me.JCClass_Validade_ep = Nothing
+            Me.JCClass_Observacao_ep = Nothing
+            Me.JCClass_DataAlt_ep = Nothing
+            Me.JCClass_UsrAlt_ep = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _

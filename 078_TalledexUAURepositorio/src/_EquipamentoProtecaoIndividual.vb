@@ -1035,6 +1035,13 @@ Public MustInherit Class _EquipamentoProtecaoIndividual
 	
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_epi_J = Nothing
+			_CodIns_epi_J = Nothing
+			_CertifAprovDocAval_epi_J = Nothing
+			_AtivoInativo_epi_J = Nothing
+			_UsrAlt_epi_J = Nothing
+			_DataAlt_epi_J = Nothing
+			_Anexo_epi_J = Nothing
 		End Sub
 		''' <summary>
 		''' With no FromJoinClause the key is the bare column name, for example "Num_epi". With one

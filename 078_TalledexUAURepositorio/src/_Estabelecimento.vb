@@ -1090,11 +1090,29 @@ Public MustInherit Class _Estabelecimento
         End Sub
 
         ''' <summary>
-        ''' Clears the conditions on the JoinParameter itself. A JoinClause that already cached
-        ''' a condition in its own fields still holds it.
+        ''' Clears the conditions on the JoinParameter and the cached fields of this
+        ''' JoinClause. Another JoinClause that already cached a condition in its own fields
+        ''' still holds it.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Est_J = Nothing
+            _CodEmp_Est_J = Nothing
+            _CodObr_Est_J = Nothing
+            _CodAtvEco_Est_J = Nothing
+            _AliqGilRat_Est_J = Nothing
+            _NumProcRat_Est_J = Nothing
+            _Fap_Est_J = Nothing
+            _NumProcFap_Est_J = Nothing
+            _TipoCaepf_Est_J = Nothing
+            _IndSubstPatrObra_Est_J = Nothing
+            _NumProcAprendiz_Est_J = Nothing
+            _NumProcPCD_Est_J = Nothing
+            _DataInicio_Est_J = Nothing
+            _DataTermino_Est_J = Nothing
+            _DataAlt_Est_J = Nothing
+            _UsrAlt_Est_J = Nothing
+            _EnviaFAPeSocial_Est_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

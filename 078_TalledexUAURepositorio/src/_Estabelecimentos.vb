@@ -1353,6 +1353,18 @@ Public MustInherit Class _Estabelecimentos
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_est_J = Nothing
+            Me._Conta_est_J = Nothing
+            Me._Banco_est_J = Nothing
+            Me._Empresa_est_J = Nothing
+            Me._NumAdq_est_J = Nothing
+            Me._UsrCad_est_J = Nothing
+            Me._CodEstab_est_J = Nothing
+            Me._Descr_est_J = Nothing
+            Me._TokenIntegracao_est_J = Nothing
+            Me._DataCad_est_J = Nothing
+            Me._AtInat_est_J = Nothing
+            Me._NumProduto_est_J = Nothing
         End Sub
 
         Public function AddJoinCondition(ByVal FromJoinClause As _Estabelecimentos.JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

@@ -680,6 +680,11 @@ Public MustInherit Class _EstabelecimentosObras
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumEst_esob_J = Nothing
+            Me._Empresa_esob_J = Nothing
+            Me._Obra_esob_J = Nothing
+            Me._UsrCad_esob_J = Nothing
+            Me._DataCad_esob_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -678,6 +678,10 @@ Public MustInherit Class _EstadoConservPat
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_EstCons_J = Nothing
+            Me._Descricao_EstCons_J = Nothing
+            Me._DataAlt_EstCons_J = Nothing
+            Me._UsrAlt_EstCons_J = Nothing
 
         End Sub
 

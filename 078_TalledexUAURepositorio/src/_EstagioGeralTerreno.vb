@@ -1458,6 +1458,15 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Codigo_EstGTerr_J = Nothing
+		Me._Descricao_EstGTerr_J = Nothing
+		Me._UsrCad_EstGTerr_J = Nothing
+		Me._DataCad_EstGTerr_J = Nothing
+		Me._UsrAlt_EstGTerr_J = Nothing
+		Me._DataAlt_EstGTerr_J = Nothing
+		Me._AtInat_EstGTerr_J = Nothing
+		Me._Anexos_EstGTerr_J = Nothing
+		Me._Tipo_EstGTerr_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

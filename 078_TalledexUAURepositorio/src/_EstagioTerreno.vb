@@ -1212,8 +1212,16 @@ Public MustInherit Class _EstagioTerreno
         ''' </summary>
         Protected Sub ClearJoinConditions()
             ' Removes every condition, including ones the cached properties of this wrapper
-            ' still hold. After this, those cached references are no longer part of the join.
+            ' still hold, and sets those cached fields back to Nothing.
             _joinparameter.JoinConditions.Clear()
+            _CodTerr_EstTerr_J = Nothing
+            _CodEstagio_EstTerr_J = Nothing
+            _Num_EstTerr_J = Nothing
+            _UsrCad_EstTerr_J = Nothing
+            _DataCad_EstTerr_J = Nothing
+            _Anexos_EstTerr_J = Nothing
+            _Observacao_EstTerr_J = Nothing
+            _Tipo_EstTerr_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim jc As JoinCondition

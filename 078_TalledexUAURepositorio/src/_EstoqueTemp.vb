@@ -1689,6 +1689,20 @@ Public MustInherit Class _EstoqueTemp
 		Protected Sub ClearJoinConditions()
 		
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_tmp_J = Nothing
+			Me._Obra_tmp_J = Nothing
+			Me._Item_tmp_J = Nothing
+			Me._Mes_tmp_J = Nothing
+			Me._Comp_tmp_J = Nothing
+			Me._Prod_tmp_J = Nothing
+			Me._Contrato_tmp_J = Nothing
+			Me._Ins_tmp_J = Nothing
+			Me._NumProc_tmp_J = Nothing
+			Me._InsumoProc_tmp_J = Nothing
+			Me._EstSai_tmp_J = Nothing
+			Me._Qtde_tmp_J = Nothing
+			Me._Preco_tmp_J = Nothing
+			Me._CompPrecoReal_tmp_J = Nothing
 				
 		End Sub
 

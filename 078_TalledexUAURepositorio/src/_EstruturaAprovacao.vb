@@ -743,6 +743,15 @@ Public MustInherit Class _EstruturaAprovacao
 
     Protected Sub ClearJoinConditions()
       Me._joinparameter.JoinConditions.Clear()
+      Me._Num_EstAp_J = Nothing
+      Me._Descricao_EstAp_J = Nothing
+      Me._Anexos_EstAp_J = Nothing
+      Me._QuemCad_EstAp_J = Nothing
+      Me._Atlnat_EstAp_J = Nothing
+      Me._DataCad_EstAp_J = Nothing
+      Me._DataAlt_EstAp_J = Nothing
+      Me._UsrAlt_EstAp_J = Nothing
+      Me._ValidaPor_EstAp_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause as _EstruturaAprovacao.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

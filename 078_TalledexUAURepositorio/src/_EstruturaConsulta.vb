@@ -928,6 +928,12 @@ End Sub
 			End Sub
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Num_etc_J = Nothing
+				Me._Nome_etc_J = Nothing
+				Me._Descr_etc_J = Nothing
+				Me._UsrCad_etc_J = Nothing
+				Me._DataCad_etc_J = Nothing
+				Me._IntExt_etc_J = Nothing
 			End Sub
 
 		' FromJoinClause é a tabela ou a junção (JoinClause) da qual a tabela ou junção referenciada

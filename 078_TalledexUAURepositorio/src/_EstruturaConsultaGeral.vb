@@ -1031,6 +1031,16 @@ Public Class JoinClause
 		
            Protected Sub ClearJoinConditions()
                _joinparameter.JoinConditions.Clear()
+               _NumEtc_ecg_J = Nothing
+               _NumCons_ecg_J = Nothing
+               _Num_ecg_J = Nothing
+               _NumEcgPai_ecg_J = Nothing
+               _NumConsPai_ecg_J = Nothing
+               _NumEtcPai_ecg_J = Nothing
+               _IntExtCons_ecg_J = Nothing
+               _IntExtEstrut_ecg_J = Nothing
+               _IntExtConsPai_ecg_J = Nothing
+               _IntExtEstrutPai_ecg_J = Nothing
            End Sub
 		
 		''' <summary>

@@ -1390,6 +1390,15 @@ Public MustInherit Class _EstruturaContrato
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_est_J = Nothing
+			_Contrato_est_J = Nothing
+			_Item_est_J = Nothing
+			_Sequencia_est_J = Nothing
+			_Serv_est_J = Nothing
+			_Tipo_est_J = Nothing
+			_CodItem_est_J = Nothing
+			_Qtde_est_J = Nothing
+			_Usuario_est_J = Nothing
 		End Sub
 		
 		Private _joinparameter As JoinParameter

@@ -1601,6 +1601,17 @@ Public MustInherit Class _EstruturaContratoHist
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_estHist_J = Nothing
+            _Contrato_estHist_J = Nothing
+            _NumHist_esthist_J = Nothing
+            _Item_estHist_J = Nothing
+            _Sequencia_estHist_J = Nothing
+            _Serv_estHist_J = Nothing
+            _Tipo_estHist_J = Nothing
+            _CodItem_estHist_J = Nothing
+            _Qtde_estHist_J = Nothing
+            _Preco_estHist_J = Nothing
+            _Usuario_estHist_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

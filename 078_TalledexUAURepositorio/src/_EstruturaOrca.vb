@@ -660,6 +660,19 @@ End Sub
 	
 protected Sub ClearJoinConditions()
 	Me._joinparameter.JoinConditions.Clear()
+	Me._Empresa_eo_J = Nothing
+	Me._Obra_eo_J = Nothing
+	Me._NumOrca_eo_J = Nothing
+	Me._Item_eo_J = Nothing
+	Me._Serv_eo_J = Nothing
+	Me._Sequencia_eo_J = Nothing
+	Me._Tipo_eo_J = Nothing
+	Me._CodItem_eo_J = Nothing
+	Me._Qtde_eo_J = Nothing
+	Me._Valor_eo_J = Nothing
+	Me._Usuario_eo_J = Nothing
+	Me._Dini_eo_J = Nothing
+	Me._Dfim_eo_J = Nothing
 End Sub
 	
 	

@@ -906,6 +906,14 @@ End Class
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_eoc_J = Nothing
+            _Obra_eoc_J = Nothing
+            _NumOrca_eoc_J = Nothing
+            _Serv_eoc_J = Nothing
+            _Item_eoc_J = Nothing
+            _Periodo_eoc_J = Nothing
+            _Sequencia_eoc_J = Nothing
+            _Qtde_eoc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

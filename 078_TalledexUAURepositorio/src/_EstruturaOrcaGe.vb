@@ -1020,6 +1020,20 @@ Public MustInherit Class _EstruturaOrcaGe
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_eo_J = Nothing
+            _Obra_eo_J = Nothing
+            _NumOrca_eo_J = Nothing
+            _Item_eo_J = Nothing
+            _Serv_eo_J = Nothing
+            _Sequencia_eo_J = Nothing
+            _Tipo_eo_J = Nothing
+            _CodItem_eo_J = Nothing
+            _Qtde_eo_J = Nothing
+            _Valor_eo_J = Nothing
+            _Usuario_eo_J = Nothing
+            _Dini_eo_J = Nothing
+            _Dfim_eo_J = Nothing
+            _NumGe_eo_J = Nothing
         End Sub
 
         Private _tearOff As TearOffJoinParameter

@@ -1545,6 +1545,18 @@ Public MustInherit Class _EstruturaPlan
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_ep_J = Nothing
+			Me._Obra_ep_J = Nothing
+			Me._Item_ep_J = Nothing
+			Me._Mes_ep_J = Nothing
+			Me._Serv_ep_J = Nothing
+			Me._Prod_ep_J = Nothing
+			Me._Contrato_ep_J = Nothing
+			Me._Sequencia_ep_J = Nothing
+			Me._Qtde_ep_J = Nothing
+			Me._Usuario_ep_J = Nothing
+			Me._Anexos_ep_J = Nothing
+			Me._DataCad_ep_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

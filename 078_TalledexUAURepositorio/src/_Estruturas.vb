@@ -963,6 +963,11 @@ Public MustInherit Class _Estruturas
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodEstru_Est_J = Nothing
+			Me._Sequencia_Est_J = Nothing
+			Me._Tipo_Est_J = Nothing
+			Me._Descricao_Est_J = Nothing
+			Me._CodItem_Est_J = Nothing
 		End Sub
 
 		''' <summary>

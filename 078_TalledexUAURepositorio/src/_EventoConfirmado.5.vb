@@ -539,11 +539,43 @@ Partial Public MustInherit Class _EventoConfirmado
 
 		''' <summary>
 		''' Empties the join parameter's condition collection directly. The cached _J fields are
-		''' left as they are, so properties read earlier keep returning their previous condition
-		''' objects.
+		''' set back to Nothing, so properties read earlier register new condition objects on
+		''' their next read.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodEmp_evtc_J = Nothing
+			_NumSeq_evtc_J = Nothing
+			_NumLote_evtc_J = Nothing
+			_ChaveAcesso_evtc_J = Nothing
+			_CodTipo_evtc_J = Nothing
+			_Situacao_evtc_J = Nothing
+			_GrupoEvento_evtc_J = Nothing
+			_TipoEnvio_evtc_J = Nothing
+			_ReciboEntrega_evtc_J = Nothing
+			_TipoAmbiente_evtc_J = Nothing
+			_ProcEmissao_evtc_J = Nothing
+			_VerProcEmissao_evtc_J = Nothing
+			_CodResProc_evtc_J = Nothing
+			_DtCadastro_evtc_J = Nothing
+			_DtEntrega_evtc_J = Nothing
+			_DtRetorno_evtc_J = Nothing
+			_Retificacao_evtc_J = Nothing
+			_AcaoEvento_evtc_J = Nothing
+			_IdRegistro_evtc_J = Nothing
+			_XMLEvento_evtc_J = Nothing
+			_UsrAlt_evtc_J = Nothing
+			_CodObr_evtc_J = Nothing
+			_NumSeqEvtcRetif_evtc_J = Nothing
+			_CodEmpEvtcRetif_evtc_J = Nothing
+			_NumCapRH_evtc_J = Nothing
+			_DataFolha_evtc_J = Nothing
+			_VersaoLayout_evtc_J = Nothing
+			_CodResposta_evtc_J = Nothing
+			_DataInicio_evtc_J = Nothing
+			_DataTermino_evtc_J = Nothing
+			_AtInat_evtc_J = Nothing
+			_ReciboManual_evtc_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -2321,6 +2321,25 @@ Public MustInherit Class _EventoConsulta
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumSeq_EvtCon_J = Nothing
+            _CodEmpresa_EvtCon_J = Nothing
+            _TipoConsulta_EvtCon_J = Nothing
+            _TipoEvento_EvtCon_J = Nothing
+            _DataInicio_EvtCon_J = Nothing
+            _DataTermino_EvtCon_J = Nothing
+            _MesAno_EvtCon_J = Nothing
+            _CPF_EvtCon_J = Nothing
+            _Status_EvtCon_J = Nothing
+            _Origem_EvtCon_J = Nothing
+            _ChaveEvento_EvtCon_J = Nothing
+            _CodRespostaIdChave_EvtCon_J = Nothing
+            _DescRespostaIdChave_EvtCon_J = Nothing
+            _ArqRespostaIdChaveXML_EvtCon_J = Nothing
+            _DataCad_EvtCon_J = Nothing
+            _UsrCad_EvtCon_J = Nothing
+            _DataAlt_EvtCon_J = Nothing
+            _UsrAlt_EvtCon_J = Nothing
+            _OpcaoData_EvtCon_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

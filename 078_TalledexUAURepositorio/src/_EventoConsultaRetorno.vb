@@ -1549,6 +1549,16 @@ Public MustInherit Class _EventoConsultaRetorno
 		
 		Protected sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumRetorno_EvtCR_J = Nothing
+			Me._NumSeqEvtCon_EvtCR_J = Nothing
+			Me._IDEvento_EvtCR_J = Nothing
+			Me._ReciboEntrega_EvtCR_J = Nothing
+			Me._Download_EvtCR_J = Nothing
+			Me._ArquivoDownloadXML_EvtCR_J = Nothing
+			Me._CodRespostaDownload_EvtCR_J = Nothing
+			Me._DescRespostaDownload_EvtCR_J = Nothing
+			Me._DataDownload_EvtCR_J = Nothing
+			Me._UsrDownload_EvtCR_J = Nothing
 		End sub
 		
 		''' <summary>

@@ -133,13 +133,43 @@ Partial Public MustInherit Class _EventoPendente
 		End Sub
 
 		''' <summary>
-		''' Only the collection in the join parameter is emptied. The per-column fields below
-		''' keep the conditions they already hold, so a property read before this call returns
-		''' that same object afterwards, even though it is no longer in the collection.
+		''' Empties the collection in the join parameter and sets the per-column fields below
+		''' back to Nothing, so a property read after this call registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			'limpar as condições de join
 			_joinparameter.JoinConditions.Clear()
+			_CodEmp_evtp_J = Nothing
+			_NumSeq_evtp_J = Nothing
+			_NumLote_evtp_J = Nothing
+			_ChaveAcesso_evtp_J = Nothing
+			_CodTipo_evtp_J = Nothing
+			_Situacao_evtp_J = Nothing
+			_GrupoEvento_evtp_J = Nothing
+			_TipoEnvio_evtp_J = Nothing
+			_ReciboEntrega_evtp_J = Nothing
+			_TipoAmbiente_evtp_J = Nothing
+			_ProcEmissao_evtp_J = Nothing
+			_VerProcEmissao_evtp_J = Nothing
+			_CodResProc_evtp_J = Nothing
+			_DtCadastro_evtp_J = Nothing
+			_DtEntrega_evtp_J = Nothing
+			_DtRetorno_evtp_J = Nothing
+			_Retificacao_evtp_J = Nothing
+			_AcaoEvento_evtp_J = Nothing
+			_IdRegistro_evtp_J = Nothing
+			_XMLEvento_evtp_J = Nothing
+			_UsrAlt_evtp_J = Nothing
+			_CodObr_evtp_J = Nothing
+			_CodEmpEvtcRetif_evtp_J = Nothing
+			_NumSeqEvtcRetif_evtp_J = Nothing
+			_NumCapRH_evtp_J = Nothing
+			_DataFolha_evtp_J = Nothing
+			_VersaoLayout_evtp_J = Nothing
+			_CodResposta_evtp_J = Nothing
+			_DataInicio_evtp_J = Nothing
+			_DataTermino_evtp_J = Nothing
+			_ReciboManual_evtp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition

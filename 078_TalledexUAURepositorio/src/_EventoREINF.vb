@@ -2267,6 +2267,31 @@ Public MustInherit Class _EventoREINF
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumEvento_evtr_J = Nothing
+			Me._Empresa_evtr_J = Nothing
+			Me._NumLote_evtr_J = Nothing
+			Me._CodEvento_evtr_J = Nothing
+			Me._Situacao_evtr_J = Nothing
+			Me._GrupoEvento_evtr_J = Nothing
+			Me._TipoEnvio_evtr_J = Nothing
+			Me._ReciboEntrega_evtr_J = Nothing
+			Me._TipoAmbiente_evtr_J = Nothing
+			Me._ProcEmissao_evtr_J = Nothing
+			Me._VerProcEmissao_evtr_J = Nothing
+			Me._CodResProc_evtr_J = Nothing
+			Me._AcaoEvento_evtr_J = Nothing
+			Me._IdRegistro_evtr_J = Nothing
+			Me._XMLEvento_evtr_J = Nothing
+			Me._VersaoLayout_evtr_J = Nothing
+			Me._DataRetorno_evtr_J = Nothing
+			Me._DataEntrega_evtr_J = Nothing
+			Me._DataInicio_evtr_J = Nothing
+			Me._DataTermino_evtr_J = Nothing
+			Me._DataCadastro_evtr_J = Nothing
+			Me._UsrCad_evtr_J = Nothing
+			Me._NumEventoAlterado_evtr_J = Nothing
+			Me._EmpresaEscr_evtr_J = Nothing
+			Me._IdentificadorSCP_evtr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _EventoREINF.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -433,6 +433,13 @@ Public MustInherit Class _EventoREINFApuracaoCPRBDetalhe
 		Protected Sub ClearJoinConditions()
 		    
 		    Me._joinparameter.JoinConditions.Clear()
+		    Me._NumEvento_evapd_J = Nothing
+		    Me._NumApCprbD_evapd_J = Nothing
+		    Me._ValTotalBruto_evapd_J = Nothing
+		    Me._ValBaseCalculoCPRB_evapd_J = Nothing
+		    Me._ValAdicoesCPRB_evapd_J = Nothing
+		    Me._ValExclusoesCPRB_evapd_J = Nothing
+		    Me._ValCPRB_evapd_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause , _

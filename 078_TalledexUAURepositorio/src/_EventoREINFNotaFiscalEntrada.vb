@@ -2247,6 +2247,24 @@ Public MustInherit Class _EventoREINFNotaFiscalEntrada
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpresaNF_evtrnf_J = Nothing
+			Me._NumNF_evtrnf_J = Nothing
+			Me._NumEvento_evtrnf_J = Nothing
+			Me._DataPagamento_evtrnf_J = Nothing
+			Me._Num_evtrnf_J = Nothing
+			Me._ValTotalBruto_evtrnf_J = Nothing
+			Me._ValBaseCalculoINSS_evtrnf_J = Nothing
+			Me._ValINSS_evtrnf_J = Nothing
+			Me._ValBaseCalculoIR_evtrnf_J = Nothing
+			Me._ValIR_evtrnf_J = Nothing
+			Me._ValBaseCalculoPIS_evtrnf_J = Nothing
+			Me._ValPIS_evtrnf_J = Nothing
+			Me._ValBaseCalculoCOFINS_evtrnf_J = Nothing
+			Me._ValCOFINS_evtrnf_J = Nothing
+			Me._ValBaseCalculoCSLL_evtrnf_J = Nothing
+			Me._ValCSLL_evtrnf_J = Nothing
+			Me._ValBaseCalculoAgreg_evtrnf_J = Nothing
+			Me._ValAgreg_evtrnf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -818,6 +818,12 @@ Public MustInherit Class _EventoREINFNotaFiscalSaida
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._EmpresaNF_evtrnf_J = Nothing
+            Me._NumNF_evtrnf_J = Nothing
+            Me._NumEvento_evtrnf_J = Nothing
+            Me._ValTotalBruto_evtrnf_J = Nothing
+            Me._ValBaseCalculoINSS_evtrnf_J = Nothing
+            Me._ValINSS_evtrnf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,

@@ -1306,6 +1306,16 @@ Public MustInherit Class _EventoREINFProcessoPagamento
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumEvento_evtrp_J = Nothing
+            Me._EmpresaPag_evtrp_J = Nothing
+            Me._ObraProcPag_evtrp_J = Nothing
+            Me._BancoProcPag_evtrp_J = Nothing
+            Me._NumProcPag_evtrp_J = Nothing
+            Me._NumParcPag_evtrp_J = Nothing
+            Me._NumChqPag_evtrp_J = Nothing
+            Me._CapPag_evtrp_J = Nothing
+            Me._ValTotalBruto_evtrp_J = Nothing
+            Me._ValRetencao_evtrp_J = Nothing
 
         End Sub
 

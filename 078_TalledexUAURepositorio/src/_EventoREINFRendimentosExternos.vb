@@ -830,6 +830,9 @@ Public MustInherit Class _EventoREINFRendimentosExternos
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_evtre_J = Nothing
+            Me._NumEvento_evtre_J = Nothing
+            Me._NumRend_evtre_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

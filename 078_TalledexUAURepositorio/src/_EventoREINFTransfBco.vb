@@ -1189,10 +1189,17 @@ End Class
 
 	''' <summary>
 	''' Removes every condition of this join, including those cached in this clause's
-	''' properties, which then no longer match the stored conditions.
+	''' properties, whose fields are also set back to Nothing.
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Num_evtrtb_J = Nothing
+		Me._NumEvento_evtrtb_J = Nothing
+		Me._EmpresaTb_evtrtb_J = Nothing
+		Me._NumDocTb_evtrtb_J = Nothing
+		Me._DataTb_evtrtb_J = Nothing
+		Me._BcoDebTb_evtrtb_J = Nothing
+		Me._ContaDebTb_evtrtb_J = Nothing
 	End Sub	
 	
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, Byval ColumnParameter as Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition

@@ -1410,6 +1410,16 @@ Public MustInherit Class _EventoTotalizador
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumEvtCon_evtt_J = Nothing
+            _CodEmp_evtt_J = Nothing
+            _TipoEvento_evtt_J = Nothing
+            _NrRecArqBase_evtt_J = Nothing
+            _IndApuracao_evtt_J = Nothing
+            _DtFolha_evtt_J = Nothing
+            _XMLEvento_evtt_J = Nothing
+            _DtCadastro_evtt_J = Nothing
+            _UsrCadastro_evtt_J = Nothing
+            _Num_evtt_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -311,6 +311,9 @@ Public MustInherit Class _EventoWebhook
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_ewk_J = Nothing
+            Me._Evento_ewk_J = Nothing
+            Me._Descricao_ewk_J = Nothing
 
         End Sub
 

@@ -802,6 +802,11 @@ Public MustInherit Class _Evidencia
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCapRH_Ev_J = Nothing
+			Me._NumTipCapaci_Ev_J = Nothing
+			Me._Evidencia_Ev_J = Nothing
+			Me._DataAlt_Ev_J = Nothing
+			Me._UsrAlt_Ev_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause As _Evidencia.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

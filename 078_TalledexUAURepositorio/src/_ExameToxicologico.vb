@@ -1466,6 +1466,16 @@ Public MustInherit Class _ExameToxicologico
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_Etx_J = Nothing
+            Me._CodigoExame_Etx_J = Nothing
+            Me._DataExame_Etx_J = Nothing
+            Me._CodPesLaboratorio_Etx_J = Nothing
+            Me._CRMcMed_Etx_J = Nothing
+            Me._UFcMed_Etx_J = Nothing
+            Me._UsrCad_Etx_J = Nothing
+            Me._DataCad_Etx_J = Nothing
+            Me._Sequencia_Etx_J = Nothing
+            Me._Anexos_Etx_J = Nothing
         End Sub
 
         Private _tearOff As TearOffJoinParameter

@@ -470,6 +470,10 @@ Public Sub Item(ByVal Index As Integer)
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_exmed_J = Nothing
+            Me._Contrato_exmed_J = Nothing
+            Me._CodMed_exmed_J = Nothing
+            Me._Valor_exmed_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, _

@@ -1471,6 +1471,16 @@ Partial Public MustInherit Class _ExcluMail
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_To_mail_J = Nothing
+			_From_mail_J = Nothing
+			_Dthrsend_mail_J = Nothing
+			_Dthrread_mail_J = Nothing
+			_Msg_mail_J = Nothing
+			_Stsend_mail_J = Nothing
+			_Stread_mail_J = Nothing
+			_Ass_mail_J = Nothing
+			_Dtharquiv_mail_J = Nothing
+			_Num_mail_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1085,6 +1085,13 @@ Public MustInherit Class _ExposicaoRiscoFunc
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ExpRFun_J = Nothing
+            _NumCapRH_ExpRFun_J = Nothing
+            _DataInicio_ExpRFun_J = Nothing
+            _DataTermino_ExpRFun_J = Nothing
+            _Anexos_ExpRFun_J = Nothing
+            _DataAlt_ExpRFun_J = Nothing
+            _UsrAlt_ExpRFun_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause , ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

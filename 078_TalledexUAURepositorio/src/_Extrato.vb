@@ -933,6 +933,18 @@ Public MustInherit Class _Extrato
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_doc_J = Nothing
+			_Banco_doc_J = Nothing
+			_Conta_doc_J = Nothing
+			_Numero_doc_J = Nothing
+			_Data_doc_J = Nothing
+			_Tipo_doc_J = Nothing
+			_Descricao_doc_J = Nothing
+			_Valor_doc_J = Nothing
+			_Status_doc_J = Nothing
+			_Anexos_Doc_J = Nothing
+			_UsrCad_doc_J = Nothing
+			_DataCad_doc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -51,13 +51,54 @@ Partial Public MustInherit Class _ExtratoAuditoria
 		End Sub
 
 		''' <summary>
-		''' Clearing empties the shared JoinConditions but leaves this clause's per-column fields
-		''' set. A column property read before the clear keeps returning its earlier condition,
-		''' which is no longer in the collection, while reading the same column through TearOff
-		''' creates and registers a new one.
+		''' Clearing empties the shared JoinConditions and sets this clause's per-column fields
+		''' back to Nothing, so a later column property read goes through TearOff again and
+		''' registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_DataAud_exa_J = Nothing
+			_Num_exa_J = Nothing
+			_Empresa_exa_J = Nothing
+			_NumeroBanco_exa_J = Nothing
+			_ContaBanco_exa_J = Nothing
+			_UsrCad_exa_J = Nothing
+			_DataCad_exa_J = Nothing
+			_Status_exa_J = Nothing
+			_ValCredUAU_exa_J = Nothing
+			_ValCredExtrato_exa_J = Nothing
+			_ValDifCred_exa_J = Nothing
+			_ValDebUAU_exa_J = Nothing
+			_ValDebExtrato_exa_J = Nothing
+			_ValDifDeb_exa_J = Nothing
+			_NumeroBancoExtrato_exa_J = Nothing
+			_ContaBancoExtrato_exa_J = Nothing
+			_CNPJCPFExtrato_exa_J = Nothing
+			_StatusConciliacao_exa_J = Nothing
+			_ValSaldoIniUau_exa_J = Nothing
+			_ValCredEletUAU_exa_J = Nothing
+			_ValDebEletUAU_exa_J = Nothing
+			_ValSaldoFimUau_exa_J = Nothing
+			_ValSaldoIniExtrato_exa_J = Nothing
+			_ValCredEletExtrato_exa_J = Nothing
+			_ValDebEletExtrato_exa_J = Nothing
+			_ValSaldoFimExtrato_exa_J = Nothing
+			_ValDifSaldoIni_exa_J = Nothing
+			_ValDifCredElet_exa_J = Nothing
+			_ValDifDebElet_exa_J = Nothing
+			_ValDifSaldoFim_exa_J = Nothing
+			_StatusControleFin_exa_J = Nothing
+			_CodigoCmf_exa_J = Nothing
+			_ObsValidacao_exa_J = Nothing
+			_DataValidacao_exa_J = Nothing
+			_UsrValidou_exa_J = Nothing
+			_PossuiRetroativo_exa_J = Nothing
+			_DataExtrato_exa_J = Nothing
+			_ArquivoExtrato_exa_J = Nothing
+			_ValSaldoBloqueado24h_exa_J = Nothing
+			_ValSaldoBloqueadoAcima24h_exa_J = Nothing
+			_NomeArquivo_exa_J = Nothing
+			_LocalArquivo_exa_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1668,6 +1668,18 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_DataAudExa_eal_J = Nothing
+			_NumExa_eal_J = Nothing
+			_Num_eal_J = Nothing
+			_TipoLanc_eal_J = Nothing
+			_ValLanc_eal_J = Nothing
+			_CodHistBanco_eal_J = Nothing
+			_DescHistBanco_eal_J = Nothing
+			_CodCategLanc_eal_J = Nothing
+			_DescCategLanc_eal_J = Nothing
+			_DataExtrato_eal_J = Nothing
+			_LinhaArq_eal_J = Nothing
+			_ProcessouUAU_eal_J = Nothing
 
 		End Sub
 

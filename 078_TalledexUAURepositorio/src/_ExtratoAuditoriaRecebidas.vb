@@ -1709,6 +1709,19 @@ Public Class ColumnNames
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._DataAudExa_ear_J = Nothing
+            Me._NumExa_ear_J = Nothing
+            Me._Num_ear_J = Nothing
+            Me._Empresa_ear_J = Nothing
+            Me._Obra_ear_J = Nothing
+            Me._NumVend_ear_J = Nothing
+            Me._NumParc_ear_J = Nothing
+            Me._ParcType_ear_J = Nothing
+            Me._Tipo_ear_J = Nothing
+            Me._NumParcGer_ear_J = Nothing
+            Me._Valor_ear_J = Nothing
+            Me._DataVencimento_ear_J = Nothing
+            Me._DataRecebimento_ear_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as _ExtratoAuditoriaRecebidas.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

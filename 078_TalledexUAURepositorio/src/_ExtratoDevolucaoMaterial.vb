@@ -1533,6 +1533,18 @@ Public MustInherit Class _ExtratoDevolucaoMaterial
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_edm_J = Nothing
+			_CodForn_edm_J = Nothing
+			_DataCad_edm_J = Nothing
+			_Valor_edm_J = Nothing
+			_Tipo_edm_J = Nothing
+			_NumDev_edm_J = Nothing
+			_UsrCad_edm_J = Nothing
+			_Anexos_edm_J = Nothing
+			_EmailForn_edm_J = Nothing
+			_Cap_edm_J = Nothing
+			_HistLanc_edm_J = Nothing
+			_HistLancPago_edm_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As DAL.JoinCondition

@@ -1775,6 +1775,18 @@ Public MustInherit Class _FEstoque
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_est_J = Nothing
+            Me._NumEst_Est_J = Nothing
+            Me._NumProc_Est_J = Nothing
+            Me._Obra_Est_J = Nothing
+            Me._NumCot_Est_J = Nothing
+            Me._Ins_Est_J = Nothing
+            Me._DataCad_Est_J = Nothing
+            Me._Qtde_Est_J = Nothing
+            Me._ValPrecoUnit_Est_J = Nothing
+            Me._Status_Est_J = Nothing
+            Me._ControlaEst_Est_J = Nothing
+            Me._NumOC_Est_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

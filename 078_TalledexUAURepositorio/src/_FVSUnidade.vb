@@ -1800,6 +1800,19 @@ Public MustInherit Class _FVSUnidade
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_FvsUn_J = Nothing
+		_Obra_FvsUn_J = Nothing
+		_CodServico_FvsUn_J = Nothing
+		_NumContServ_FvsUn_J = Nothing
+		_Prod_FvsUn_J = Nothing
+		_NumPer_FvsUn_J = Nothing
+		_Anexos_FvsUn_J = Nothing
+		_UsrAlt_FvsUn_J = Nothing
+		_DataAlt_FvsUn_J = Nothing
+		_Origem_FvsUn_J = Nothing
+		_Aprovada_FvsUn_J = Nothing
+		_UsrAprov_FvsUn_J = Nothing
+		_DataAprov_FvsUn_J = Nothing
 	End Sub
 	
 	''' <summary>

@@ -1154,6 +1154,22 @@ Public MustInherit Class _FVSUnidadeEstrutura
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Empresa_FvsUnEst_J = Nothing
+				_Obra_FvsUnEst_J = Nothing
+				_CodServico_FvsUnEst_J = Nothing
+				_NumContServ_FvsUnEst_J = Nothing
+				_Prod_FvsUnEst_J = Nothing
+				_NumPer_FvsUnEst_J = Nothing
+				_Sequencia_FvsUnEst_J = Nothing
+				_Tipo_FvsUnEst_J = Nothing
+				_CodItem_FvsUnEst_J = Nothing
+				_Anexos_FvsUnEst_J = Nothing
+				_UsrAlt_FvsUnEst_J = Nothing
+				_DataAlt_FvsUnEst_J = Nothing
+				_Origem_FvsUnEst_J = Nothing
+				_Aprovada_FvsUnEst_J = Nothing
+				_UsrAprov_FvsUnEst_J = Nothing
+				_DataAprov_FvsUnEst_J = Nothing
 			End Sub
 			
 			''' <summary>

@@ -838,6 +838,11 @@ Partial Public MustInherit Class _FaixaAprovDepartamento
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodCadDepartamentos_fApDep_J = Nothing
+            Me._NumFaixaAp_fApDep_J = Nothing
+            Me._NumEstAp_fApDep_J = Nothing
+            Me._CodCadCargos_fApDep_J = Nothing
+            Me._Sequencia_fApDep_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter,

@@ -1050,6 +1050,11 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
       End Sub
       Protected Sub ClearJoinConditions()
           _joinparameter.JoinConditions.Clear()
+          _Num_FaixaAp_J = Nothing
+          _NumEstAp_faixaAp_J = Nothing
+          _ValorInicial_faixaAp_J = Nothing
+          _ValorFinal_faixaAp_J = Nothing
+          _QtdeAprovacao_faixaAp_J = Nothing
       End Sub
       ''' <summary>
       ''' Add Join Condition == FromJoinClause = Nothing para considerar o source

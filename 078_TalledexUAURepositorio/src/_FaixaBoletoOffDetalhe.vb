@@ -1104,6 +1104,12 @@ Public MustInherit Class _FaixaBoletoOffDetalhe
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_fbod_J = Nothing
+            Me._Banco_fbod_J = Nothing
+            Me._SeuNumIni_fbod_J = Nothing
+            Me._SeuNumFim_fbod_J = Nothing
+            Me._NumRemessaIni_fbod_J = Nothing
+            Me._NumRemessaFim_fbod_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

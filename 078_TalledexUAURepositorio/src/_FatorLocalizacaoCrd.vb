@@ -935,6 +935,15 @@ Public MustInherit Class _FatorLocalizacaoCrd
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_flc_J = Nothing
+            Me._Num_flc_J = Nothing
+            Me._Desc_flc_J = Nothing
+            Me._Fator_flc_J = Nothing
+            Me._UsrCad_flc_J = Nothing
+            Me._DataCad_flc_J = Nothing
+            Me._UsrAlt_flc_J = Nothing
+            Me._DataAlt_flc_J = Nothing
+            Me._Anexo_flc_J = Nothing
         end sub
 
         ''' <summary>

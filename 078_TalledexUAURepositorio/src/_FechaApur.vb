@@ -2802,6 +2802,31 @@ Public MustInherit Class _FechaApur
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_fa_J = Nothing
+            Me._Mes_fa_J = Nothing
+            Me._TipoApur_fa_J = Nothing
+            Me._Status_fa_J = Nothing
+            Me._Quem_fa_J = Nothing
+            Me._OutDebDI_fa_J = Nothing
+            Me._EstCreDI_fa_J = Nothing
+            Me._OutCreCI_fa_J = Nothing
+            Me._EstDebCI_fa_J = Nothing
+            Me._DeducAp_fa_J = Nothing
+            Me._SaldoTrans_fa_J = Nothing
+            Me._NumRec_fa_J = Nothing
+            Me._DataRec_fa_J = Nothing
+            Me._VlOrgRec_fa_J = Nothing
+            Me._DataEntInf_fa_J = Nothing
+            Me._LocalEntInf_fa_J = Nothing
+            Me._CodigoObrigacao_fa_J = Nothing
+            Me._DataVenc_fa_J = Nothing
+            Me._NumCimp_fa_J = Nothing
+            Me._NumeroProcesso_fa_J = Nothing
+            Me._IndicadorOrigemProc_fa_J = Nothing
+            Me._DescrProcesso_fa_J = Nothing
+            Me._DescrCompl_fa_J = Nothing
+            Me._OutDebDoc_fa_J = Nothing
+            Me._OutCreDoc_fa_J = Nothing
 
         End Sub
 

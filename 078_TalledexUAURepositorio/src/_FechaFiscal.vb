@@ -1239,6 +1239,15 @@ Public MustInherit Class _FechaFiscal
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Fef_J = Nothing
+            _Tipo_Fef_J = Nothing
+            _Data_Fef_J = Nothing
+            _Status_Fef_J = Nothing
+            _Anexos_Fef_J = Nothing
+            _ContabilSocietario_fef_J = Nothing
+            _EncerramentoAtividade_fef_J = Nothing
+            _ApuracaoContabil_Fef_J = Nothing
+            _DataEncerramentoAtividade_Fef_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As _FechaFiscal.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1033,6 +1033,12 @@ Public MustInherit Class _FechaFiscalBancoConta
 			
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_ffbc_J = Nothing
+			Me._TipoFef_ffbc_J = Nothing
+			Me._Data_ffbc_J = Nothing
+			Me._ContabilSocietario_ffbc_J = Nothing
+			Me._NumBanco_ffbc_J = Nothing
+			Me._Conta_ffbc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -242,11 +242,79 @@ Partial Public MustInherit Class _Ferias
 
         ''' <summary>
         ''' This is available only to derived classes. It empties the whole condition dictionary,
-        ''' but the cached *_J fields below are left as they are, so the column properties keep
-        ''' returning the objects they returned before.
+        ''' and also sets the cached *_J fields below back to Nothing, so the column properties
+        ''' go through the tear-off again and register new conditions.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Fer_J = Nothing
+            _Obra_Fer_J = Nothing
+            _DataInicio_Fer_J = Nothing
+            _DataTermino_Fer_J = Nothing
+            _Valor_Fer_J = Nothing
+            _ValAbono_Fer_J = Nothing
+            _ValAbonoParc_Fer_J = Nothing
+            _ValIrrf_Fer_J = Nothing
+            _ValInss_Fer_J = Nothing
+            _ValAdiantamento_Fer_J = Nothing
+            _ValAdiantDecTer_Fer_J = Nothing
+            _ValAdicional_Fer_J = Nothing
+            _ValSalBase_Fer_J = Nothing
+            _PorcIrrf_Fer_J = Nothing
+            _PorcInss_Fer_J = Nothing
+            _QtdeDias_Fer_J = Nothing
+            _QtdeFaltas_Fer_J = Nothing
+            _FeriasDefinit_Fer_J = Nothing
+            _ValTotalDesc_Fer_J = Nothing
+            _ValAssiduidade_Fer_J = Nothing
+            _ValFerDobro_Fer_J = Nothing
+            _ValAbonoDobro_Fer_J = Nothing
+            _ValMedias_Fer_J = Nothing
+            _QtdeDiasCol_Fer_J = Nothing
+            _MediaHoraExtra_Fer_J = Nothing
+            _ValGratificacao_Fer_J = Nothing
+            _ValLicencaRemun_Fer_J = Nothing
+            _DataPgto_Fer_J = Nothing
+            _UsrCad_Fer_J = Nothing
+            _DataCad_Fer_J = Nothing
+            _NumFer_Fer_J = Nothing
+            _NumCapRH_Fer_J = Nothing
+            _DataAnoAq_Fer_J = Nothing
+            _Coletiva_Fer_J = Nothing
+            _NumProc_Fer_J = Nothing
+            _DescVerbaFixa_Fer_J = Nothing
+            _CalcDsrHxAdicNot_Fer_J = Nothing
+            _CalcSobPerAquisitivo_Fer_J = Nothing
+            _EmpresaProc_Fer_J = Nothing
+            _ObraProc_Fer_J = Nothing
+            _ValTribFgtsD_Fer_J = Nothing
+            _ValFgtsD_Fer_J = Nothing
+            _LicencaRemunerada_Fer_J = Nothing
+            _CAP_Fer_J = Nothing
+            _ValTribIrrf_Fer_J = Nothing
+            _AbonoAntesDepois_Fer_J = Nothing
+            _QtdeDiasAbono_Fer_J = Nothing
+            _AvosInteiroFracionado_Fer_J = Nothing
+            _FeriasConvencao_Fer_J = Nothing
+            _DataIniFerias_Fer_J = Nothing
+            _DataFimFerias_Fer_J = Nothing
+            _CodCargo_Fer_J = Nothing
+            _NumFunc_Fer_J = Nothing
+            _CodDep_Fer_J = Nothing
+            _MediasHoraExtraSeparada_Fer_J = Nothing
+            _Observacao_Fer_J = Nothing
+            _QtdeDiasLicRemunerada_Fer_J = Nothing
+            _QtdeDiasNConsiderados_fer_J = Nothing
+            _AbonoDasFaltas_fer_J = Nothing
+            _DobroParcial_fer_J = Nothing
+            _CalculoUmTerco_Fer_J = Nothing
+            _NumFerSemUmTerco_Fer_J = Nothing
+            _RemuneracaoUmTerco_Fer_J = Nothing
+            _BaseBrutaIRRF_Fer_J = Nothing
+            _VlrDedIRRFPensao_Fer_J = Nothing
+            _VlrDedIRRFDependente_Fer_J = Nothing
+            _IndicaCalculoIRRF_Fer_J = Nothing
+            _DataPrevistaPgto_Fer_J = Nothing
         End Sub
 
 
@@ -639,7 +707,7 @@ Partial Public MustInherit Class _Ferias
         ''' <summary>
         ''' This field is the cache behind the matching property above. It starts as Nothing and is
         ''' filled on the first read of that property. Only ClearJoinConditions touches the
-        ''' dictionary; nothing here resets these fields.
+        ''' dictionary; it also sets these fields back to Nothing.
         ''' </summary>
         Private _Empresa_Fer_J As JoinCondition = Nothing
 

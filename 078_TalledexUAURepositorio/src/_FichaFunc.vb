@@ -827,6 +827,18 @@ Public MustInherit Class _FichaFunc
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_FFunc_J = Nothing
+            _NumTOc_FFunc_J = Nothing
+            _Num_FFunc_J = Nothing
+            _DataOcorr_FFunc_J = Nothing
+            _DataCad_FFunc_J = Nothing
+            _UsrCad_FFunc_J = Nothing
+            _Anexos_FFunc_J = Nothing
+            _Descricao_FFunc_J = Nothing
+            _DataTermOcorr_FFunc_J = Nothing
+            _Observacao_FFunc_J = Nothing
+            _Sefip_Ffunc_J = Nothing
+            _CAGEDRAIS_FFunc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

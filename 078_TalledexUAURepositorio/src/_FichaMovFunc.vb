@@ -668,6 +668,10 @@ Public MustInherit Class _FichaMovFunc
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_FicMov_J = Nothing
+            _NumFicha_FicMov_J = Nothing
+            _NumToc_FicMov_J = Nothing
+            _NumMov_FicMov_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as Parameter, _

@@ -793,6 +793,14 @@ Public MustInherit Class _FiltroContaContabil
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Mascara_fcc_J = Nothing
+			Me._Ano_fcc_J = Nothing
+			Me._ContaInicial_fcc_J = Nothing
+			Me._UserFiltro_fcc_J = Nothing
+			Me._Relatorio_fcc_J = Nothing
+			Me._ContaFinal_plc_J = Nothing
+			Me._UtilizarFiltro_fcc_J = Nothing
+			Me._DescricaoFiltro_fcc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

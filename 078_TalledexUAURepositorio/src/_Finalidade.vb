@@ -793,6 +793,11 @@ Public MustInherit Class _Finalidade
 
            Protected Sub ClearJoinConditions()
                Me._joinparameter.JoinConditions.Clear()
+               Me._Num_fin_J = Nothing
+               Me._Descr_fin_J = Nothing
+               Me._UsrCad_fin_J = Nothing
+               Me._DataCad_fin_J = Nothing
+               Me._AtInat_fin_J = Nothing
            End Sub
 
            ' Add a custom join condition usser defined

@@ -2027,6 +2027,26 @@ Public MustInherit Class _FinanciamentoEtapa
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumBloco_FinEt_J = Nothing
+			Me._TxJuros_FinEt_J = Nothing
+			Me._TxJurosAno_FinEt_J = Nothing
+			Me._Tipo_FinEt_J = Nothing
+			Me._ValorPrincipal_FinEt_J = Nothing
+			Me._PorcExec_FinEt_J = Nothing
+			Me._PorcFin_FinEt_J = Nothing
+			Me._NumCatFin_FinEt_J = Nothing
+			Me._NumCatTAC_FinEt_J = Nothing
+			Me._NumCatJuros_FinEt_J = Nothing
+			Me._NumCatFinPgto_FinEt_J = Nothing
+			Me._NumMven_FinEt_J = Nothing
+			Me._DataPgtoFin_FinEt_J = Nothing
+			Me._NumParcPgtoFin_FinEt_J = Nothing
+			Me._PorcTAC_FinEt_J = Nothing
+			Me._ValorTAC_FinEt_J = Nothing
+			Me._UsrCad_FinEt_J = Nothing
+			Me._DataCad_FinEt_J = Nothing
+			Me._UsrAlt_FinEt_J = Nothing
+			Me._DataAlt_FinEt_J = Nothing
 		End Sub	
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _ 
 					   ByVal ColumnParameter As UAUADODB.Parameter, _ 
@@ -2562,8 +2582,8 @@ Public MustInherit Class _FinanciamentoEtapa
 		End Class
 
 		''' <summary>
-		''' Per-instance cache for join conditions. There is no reset method, so the cached
-		''' conditions live as long as this JoinClause.
+		''' Per-instance cache for join conditions. ClearJoinConditions sets them back to
+		''' Nothing; otherwise the cached conditions live as long as this JoinClause.
 		''' </summary>
 		Private _NumBloco_FinEt_J As JoinCondition = Nothing
 		Private _TxJuros_FinEt_J As JoinCondition = Nothing

@@ -1357,6 +1357,15 @@ Public MustInherit Class _FixaFunc
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_FF_J = Nothing
+            Me._CodProvDesc_FF_J = Nothing
+            Me._Qtde_FF_J = Nothing
+            Me._Valor_FF_J = Nothing
+            Me._UsrAlt_FF_J = Nothing
+            Me._DataAlt_FF_J = Nothing
+            Me._Anexos_FF_J = Nothing
+            Me._QtdeReal_FF_J = Nothing
+            Me._ParametroQtde_FF_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

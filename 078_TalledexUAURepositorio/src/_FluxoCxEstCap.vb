@@ -545,6 +545,12 @@ End Class
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cap_fccap_J = Nothing
+			Me._Item_fccap_J = Nothing
+			Me._NumLayout_fccap_J = Nothing
+			Me._UsrCad_FcCap_J = Nothing
+			Me._DataCad_FcCap_J = Nothing
+			Me._Ordem_FcCap_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -714,6 +714,13 @@ Public MustInherit Class _FluxoCxEstCategMovFin
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_fcc_J = Nothing
+            Me._CategMovFin_fcc_J = Nothing
+            Me._NumLayout_fcc_J = Nothing
+            Me._Item_fcc_J = Nothing
+            Me._UsrCad_fcc_J = Nothing
+            Me._DataCad_fcc_J = Nothing
+            Me._Ordem_fcc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

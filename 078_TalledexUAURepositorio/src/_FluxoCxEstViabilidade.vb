@@ -1111,6 +1111,12 @@ Public MustInherit Class _FluxoCxEstViabilidade
 		''' </summary>
 		protected sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumLayout_FcViab_J = Nothing
+			Me._Item_FcViab_J = Nothing
+			Me._CodCatViab_FcViab_J = Nothing
+			Me._DataCad_FcViab_J = Nothing
+			Me._Login_FcViab_J = Nothing
+			Me._Ordem_FcViab_J = Nothing
 		End sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1423,6 +1423,19 @@ Public MustInherit Class _FluxoCxEstrutura
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumLayout_Fce_J = Nothing
+			Me._Item_Fce_J = Nothing
+			Me._Tipo_Fce_J = Nothing
+			Me._Formula_Fce_J = Nothing
+			Me._Fator_Fce_J = Nothing
+			Me._UsrCad_J = Nothing
+			Me._DataCad_Fce_J = Nothing
+			Me._UsrAlt_Fce_J = Nothing
+			Me._DataAlt_Fce_J = Nothing
+			Me._Visivel_Fce_J = Nothing
+			Me._Anexos_J = Nothing
+			Me._TipoEst_Fce_J = Nothing
+			Me._Descricao_fce_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

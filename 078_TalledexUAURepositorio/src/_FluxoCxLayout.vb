@@ -501,9 +501,13 @@ Public MustInherit Class _FluxoCxLayout
 
         Protected Sub ClearJoinConditions()
             ' Clears the conditions on the shared JoinParameter. This JoinClause's cached
-            ' conditions are not reset, so they can still return conditions that are no longer
-            ' in the list.
+            ' conditions are set back to Nothing as well.
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_Fcl_J = Nothing
+            Me._Descricao_Fcl_J = Nothing
+            Me._UsrAlt_Fcl_J = Nothing
+            Me._DataAlt_Fcl_J = Nothing
+            Me._Tipo_Fcl_J = Nothing
         End Sub
 
 

@@ -405,6 +405,10 @@ End Class
 		'Limpa a condição de Join com outre tabela
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumForm_ftp_J = Nothing
+			Me._UsrCad_ftp_J = Nothing
+			Me._DataCad_ftp_J = Nothing
+			Me._CodFrm_ftp_J = Nothing
 		End Sub
 
 		Public ReadOnly Property NumForm_ftp() As Talledex.UAU.DAL.JoinCondition

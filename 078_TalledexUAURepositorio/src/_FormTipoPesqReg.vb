@@ -1011,6 +1011,11 @@ Inherits SqlClientEntity
 
 	    Protected Sub ClearJoinConditions()
 		    Me._joinparameter.JoinConditions.Clear()
+		    Me._NumForm_ftpR_J = Nothing
+		    Me._CodFrm_ftpR_J = Nothing
+		    Me._Identificador_ftpR_J = Nothing
+		    Me._UsrCad_ftpR_J = Nothing
+		    Me._DataCad_ftpR_J = Nothing
 	    End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

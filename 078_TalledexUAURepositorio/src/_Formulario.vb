@@ -706,6 +706,13 @@ cmd.CommandText = String.Format( "INSERT INTO [{0}] ({1}) VALUES ({2})  ", Me.Qu
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear() 
+			Me._Num_Form_J = Nothing
+			Me._Descr_Form_J = Nothing
+			Me._DataAlt_Form_J = Nothing
+			Me._UsrAlt_Form_J = Nothing
+			Me._Anexos_Form_J = Nothing
+			Me._AtInat_form_J = Nothing
+			Me._RespObrigat_Form_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -646,6 +646,14 @@ Public MustInherit Class _FormularioEstrutCons
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodFrm_fec_J = Nothing
+            Me._NumPasta_fec_J = Nothing
+            Me._TipoPasta_fec_J = Nothing
+            Me._NumEtc_fec_J = Nothing
+            Me._IntExtEstrut_fec_J = Nothing
+            Me._IntExtPasta_fec_J = Nothing
+            Me._UsrCad_fec_J = Nothing
+            Me._DataCad_fec_J = Nothing
         End Sub
 
         ''' <summary>

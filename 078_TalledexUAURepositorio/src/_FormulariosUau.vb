@@ -537,6 +537,11 @@ Public MustInherit Class _FormulariosUau
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cod_frm_J = Nothing
+			Me._Descr_frm_J = Nothing
+			Me._DataCad_frm_J = Nothing
+			Me._UsrCad_frm_J = Nothing
+			Me._AtInat_frm_J = Nothing
 		End Sub
 		
 		'Junção com mais de uma condição 

@@ -766,6 +766,10 @@ Public MustInherit Class _FornecContratoHist
 			Protected Sub ClearJoinConditions()
 
 				_joinparameter.JoinConditions.Clear()
+				_CodPes_FornContHist_J = Nothing
+				_Empresa_FornContHist_J = Nothing
+				_CodCont_FornContHist_J = Nothing
+				_NumHistCont_FornContHist_J = Nothing
 
 			End Sub
 

@@ -1384,6 +1384,19 @@ End Class
     End Sub
     Protected Sub ClearJoinConditions()
       _joinparameter.JoinConditions.Clear()
+      _Num_Func_J = Nothing
+      _Descricao_Func_J = Nothing
+      _CodCbo_Func_J = Nothing
+      _CodIRRF_Func_J = Nothing
+      _Gerencia_Func_J = Nothing
+      _PorcSat_Func_J = Nothing
+      _Anexos_Func_J = Nothing
+      _SalBase_Func_J = Nothing
+      _UsrCad_Func_J = Nothing
+      _DataCad_Func_J = Nothing
+      _UsrAlt_Func_J = Nothing
+      _DataAlt_Func_J = Nothing
+      _AtInat_Func_J = Nothing
     End Sub
     Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
       Dim clause As JoinCondition

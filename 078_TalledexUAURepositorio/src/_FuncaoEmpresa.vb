@@ -1610,6 +1610,16 @@ Public MustInherit Class _FuncaoEmpresa
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumFunc_FunEmp_J = Nothing
+			_CodEmp_FunEmp_J = Nothing
+			_DataInicio_FunEmp_J = Nothing
+			_DataTermino_FunEmp_J = Nothing
+			_AtInat_FunEmp_J = Nothing
+			_DataAlt_FunEmp_J = Nothing
+			_UsrAlt_FunEmp_J = Nothing
+			_Anexos_FunEmp_J = Nothing
+			_Descricao_FunEmp_J = Nothing
+			_CodCbo_FunEmp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1052,6 +1052,27 @@ Public MustInherit Class _GestaoFinImobParcelaCriada
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._ID_gfpc_J = Nothing
+            Me._Empresa_gfpc_J = Nothing
+            Me._Obra_gfpc_J = Nothing
+            Me._NumVen_gfpc_J = Nothing
+            Me._TipoPar_gfpc_J = Nothing
+            Me._NumParc_gfpc_J = Nothing
+            Me._NumParcGer_gfpc_J = Nothing
+            Me._DataCad_gfpc_J = Nothing
+            Me._UsrCad_gfpc_J = Nothing
+            Me._ValorTotal_gfpc_J = Nothing
+            Me._ValorPrincipal_gfpc_J = Nothing
+            Me._ValorJuros_gfpc_J = Nothing
+            Me._ValorCorrecao_gfpc_J = Nothing
+            Me._Vencimento_gfpc_J = Nothing
+            Me._DataCalculo_gfpc_J = Nothing
+            Me._MesReferencia_gfpc_J = Nothing
+            Me._Status_gfpc_J = Nothing
+            Me._FinanciamentoQuitado_gfpc_J = Nothing
+            Me._TipoInativacao_gfpc_J = Nothing
+            Me._UsrInativacao_gfpc_J = Nothing
+            Me._DataInativacao_gfpc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition([FromJoinClause] As JoinClause, ByVal [ColumnParameter] As UAUADODB.Parameter, Optional [Operand] As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1830,11 +1830,25 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
 
 
         ''' <summary>
-        ''' Clears every condition of this join. Cached JoinCondition fields in this clause are not
-        ''' reset by it.
+        ''' Clears every condition of this join. Cached JoinCondition fields in this clause are
+        ''' set back to Nothing by it too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _ID_gfea_J = Nothing
+            _IDParcelaCriada_gfea_J = Nothing
+            _Empresa_gfea_J = Nothing
+            _Obra_gfea_J = Nothing
+            _NumVen_gfea_J = Nothing
+            _TipoPar_gfea_J = Nothing
+            _NumParc_gfea_J = Nothing
+            _NumParcGer_gfea_J = Nothing
+            _ValorReajustado_gfea_J = Nothing
+            _ValorPrincipal_gfea_J = Nothing
+            _ValorJuros_gfea_J = Nothing
+            _ValorCorrecao_gfea_J = Nothing
+            _DataCalculo_gfea_J = Nothing
+            _Vencimento_gfea_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

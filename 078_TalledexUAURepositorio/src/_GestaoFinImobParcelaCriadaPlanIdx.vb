@@ -507,6 +507,9 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaPlanIdx
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._IDParcelaEmAberto_gfidx_J = Nothing
+            Me._CodIdx_gfidx_J = Nothing
+            Me._DataIdx_gfidx_J = Nothing
         End Sub
 
 

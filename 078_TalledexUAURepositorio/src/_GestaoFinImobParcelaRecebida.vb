@@ -1766,6 +1766,20 @@ Public MustInherit Class _GestaoFinImobParcelaRecebida
 				
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._ID_gfrec_J = Nothing
+			Me._IDParcelaCriada_gfrec_J = Nothing
+			Me._Empresa_gfrec_J = Nothing
+			Me._Obra_gfrec_J = Nothing
+			Me._NumVen_gfrec_J = Nothing
+			Me._TipoPar_gfrec_J = Nothing
+			Me._NumParc_gfrec_J = Nothing
+			Me._NumParcGer_gfrec_J = Nothing
+			Me._ValorReajustado_gfrec_J = Nothing
+			Me._ValorPrincipal_gfrec_J = Nothing
+			Me._ValorJuros_gfrec_J = Nothing
+			Me._ValorCorrecao_gfrec_J = Nothing
+			Me._DataRec_gfrec_J = Nothing
+			Me._Vencimento_gfrec_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _GestaoFinImobParcelaRecebida.JoinClause,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Igual) As JoinCondition

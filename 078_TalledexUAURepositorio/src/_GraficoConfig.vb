@@ -1239,6 +1239,15 @@ Public MustInherit Class _GraficoConfig
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumEtc_gfc_J = Nothing
+			_NumCons_gfc_J = Nothing
+			_NumEcg_gfc_J = Nothing
+			_EixoX_gfc_J = Nothing
+			_EixoY_gfc_J = Nothing
+			_EixoValor_gfc_J = Nothing
+			_IntExtCons_gfc_J = Nothing
+			_IntExtEstrut_gfc_J = Nothing
+			_Titulo_gfc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1437,6 +1437,18 @@ Partial Public MustInherit Class _GraficoParametro
 	
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Parametro_gfp_J = Nothing
+            _NumEtc_gfp_J = Nothing
+            _NumCons_gfp_J = Nothing
+            _NumEcg_gfp_J = Nothing
+            _Tipo_gfp_J = Nothing
+            _Descr_gfp_J = Nothing
+            _ValorDef_gfp_J = Nothing
+            _IntExtCons_gfp_J = Nothing
+            _IntExtEstrut_gfp_J = Nothing
+            _ConsParam_gfp_J = Nothing
+            _Restrito_gfp_J = Nothing
+            _MultiSelecao_gfp_J = Nothing
         End Sub
 	
         ''' <summary>

@@ -468,6 +468,10 @@ Public MustInherit Class _GrauInstrucao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_grau_J = Nothing
+            Me._Descricao_grau_J = Nothing
+            Me._UsrAlt_grau_J = Nothing
+            Me._DataAlt_grau_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause as JoinClause,ColumnParameter as UAUADODB.Parameter,Optional Operand as Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

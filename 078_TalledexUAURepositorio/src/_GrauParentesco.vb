@@ -694,6 +694,10 @@ Public MustInherit Class _GrauParentesco
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_Gpar_J = Nothing
+			Me._Descricao_Gpar_J = Nothing
+			Me._UsrAlt_Gpar_J = Nothing
+			Me._DataAlt_Gpar_J = Nothing
 		End Sub
 
 		''' <summary>

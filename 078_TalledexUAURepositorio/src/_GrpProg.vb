@@ -984,10 +984,15 @@ Public MustInherit Class _GrpProg
 
 		''' <summary>
 		''' Removes every condition of this join, including those cached in the properties below,
-		''' which then refer to conditions no longer in the list.
+		''' whose fields are also set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Grp_gp_J = Nothing
+			_Prog_gp_J = Nothing
+			_Atrib_gp_J = Nothing
+			_UsrCad_gp_J = Nothing
+			_DataCad_gp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1092,6 +1092,13 @@ Public MustInherit Class _GrpUsrCampoPermPrdSrv
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodGrupo_gucp_J = Nothing
+            _Campo_gucp_J = Nothing
+            _Tabela_gucp_J = Nothing
+            _Empresa_gucp_J = Nothing
+            _Prod_gucp_J = Nothing
+            _UsrCad_gucp_J = Nothing
+            _DataCad_gucp_J = Nothing
         End Sub
 
 

@@ -1004,6 +1004,13 @@ Public MustInherit Class _GrupoExposicao
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_gExp_J = Nothing
+            Me._Descricao_gExp_J = Nothing
+            Me._ObsCompl_gExp_J = Nothing
+            Me._AtivoInativo_gExp_J = Nothing
+            Me._Anexo_gExp_J = Nothing
+            Me._UsrAlt_gExp_J = Nothing
+            Me._DataAlt_gExp_J = Nothing
         End Sub
 
 

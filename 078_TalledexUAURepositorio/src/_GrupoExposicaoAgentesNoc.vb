@@ -3052,6 +3052,27 @@ Public MustInherit Class _GrupoExposicaoAgentesNoc
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumGExp_gExpAg_J = Nothing
+            _CodAgenteNoc_gExpAg_J = Nothing
+            _TipoAgenteNoc_gExpAg_J = Nothing
+            _DescrAgenteNoc_gExpAg_J = Nothing
+            _TipoAvaliacao_gExpAg_J = Nothing
+            _IntConcDose_gExpAg_J = Nothing
+            _LimiteTolerancia_gExpAg_J = Nothing
+            _UnidadeMedida_gExpAg_J = Nothing
+            _TecnicaMedicao_gExpAg_J = Nothing
+            _UtilizaEPC_gExpAg_J = Nothing
+            _EficaciaEPC_gExpAg_J = Nothing
+            _UtilizaEPI_gExpAg_J = Nothing
+            _EficaciaEPI_gExpAg_J = Nothing
+            _MedProtecao_gExpAg_J = Nothing
+            _CondFuncionamento_gExpAg_J = Nothing
+            _UsoIninterrupto_gExpAg_J = Nothing
+            _PrazoValidade_gExpAg_J = Nothing
+            _PeriodicidadeTroca_gExpAg_J = Nothing
+            _Higienizacao_gExpAg_J = Nothing
+            _UsrAlt_gExpAg_J = Nothing
+            _DataAlt_gExpAg_J = Nothing
         End SUb
     
         ''' <summary>

@@ -966,6 +966,12 @@ Public Class JoinClause
 			End Sub
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._NumGExp_gExpEpi_J = Nothing
+				Me._CodAgenteNoc_gExpEpi_J = Nothing
+				Me._TipoAgenteNoc_gExpEpi_J = Nothing
+				Me._NumEpi_gExpEpi_J = Nothing
+				Me._UsrAlt_gExpEpi_J = Nothing
+				Me._DataAlt_gExpEpi_J = Nothing
 			End Sub
 
 			''' <summary>

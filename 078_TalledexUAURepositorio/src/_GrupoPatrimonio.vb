@@ -724,6 +724,10 @@ Public MustInherit Class _GrupoPatrimonio
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Codigo_GrPat_J = Nothing
+			Me._Descricao_GrPat_J = Nothing
+			Me._DataAlt_GrPat_J = Nothing
+			Me._UsrAlt_GrPat_J = Nothing
 		End Sub		
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -350,6 +350,11 @@ Public MustInherit Class _GrupoRelacionamento
 
 		Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Num_grlc_J = Nothing
+				_Descr_grlc_J = Nothing
+				_UsrCad_grlc_J = Nothing
+				_DataCad_grlc_J = Nothing
+				_AtInat_grlc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -997,6 +997,14 @@ Public Overridable Property Codigo_cger As String
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_cger_J = Nothing
+            _Desc_cger_J = Nothing
+            _Anexos_cger_J = Nothing
+            _AtInat_cger_J = Nothing
+            _UsrCad_cger_J = Nothing
+            _DataCad_cger_J = Nothing
+            _UsrAlt_cger_J = Nothing
+            _DataAlt_cger_J = Nothing
         End Sub
     
         ''' <summary>

@@ -824,6 +824,14 @@ Public MustInherit Class _GruposDeObra
         
             Protected Sub ClearJoinConditions()
                 Me._joinparameter.JoinConditions.Clear
+                Me._Codigo_cger_J = Nothing
+                Me._Desc_cger_J = Nothing
+                Me._Anexos_Cger_J = Nothing
+                Me._AtInat_cger_J = Nothing
+                Me._UsrCad_cger_J = Nothing
+                Me._DataCad_cger_J = Nothing
+                Me._UsrAlt_cger_J = Nothing
+                Me._DataAlt_cger_J = Nothing
             End Sub
         
             Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -684,6 +684,10 @@ Public MustInherit Class _GruposDeObraPlanejamentos
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodGrupo_gop_J = Nothing
+            Me._NumPpl_gop_J = Nothing
+            Me._UsrCad_gop_J = Nothing
+            Me._DataCad_gop_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -338,6 +338,11 @@ Public MustInherit Class _GruposDeUsuario
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_cad_J = Nothing
+            Me._Descr_cad_J = Nothing
+            Me._Anexos_cad_J = Nothing
+            Me._UsrAlt_Cad_J = Nothing
+            Me._DataAlt_Cad_J = Nothing
         End Sub
 
 

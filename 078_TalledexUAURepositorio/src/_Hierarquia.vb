@@ -1088,6 +1088,14 @@ Public MustInherit Class _Hierarquia
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cod_hrq_J = Nothing
+			Me._Descr_hrq_J = Nothing
+			Me._DataCad_hrq_J = Nothing
+			Me._UsrCad_hrq_J = Nothing
+			Me._Anexos_hrq_J = Nothing
+			Me._ComCaptador_hrq_J = Nothing
+			Me._MultiNiveis_hrq_J = Nothing
+			Me._AtInat_hrq_J = Nothing
 		End Sub
 
 		''' <summary>

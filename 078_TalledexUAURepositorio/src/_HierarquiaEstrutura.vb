@@ -718,6 +718,10 @@ Public MustInherit Class _HierarquiaEstrutura
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodCargo_hqe_J = Nothing
+			Me._CodHrq_hqe_J = Nothing
+			Me._NumNivel_hqe_J = Nothing
+			Me._PodeAlterar_hqe_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1152,6 +1152,12 @@ Public MustInherit Class _HierarquiaIntegrante
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodHrq_hqi_J = Nothing
+			Me._CodCargo_hqi_J = Nothing
+			Me._CodPes_hqi_J = Nothing
+			Me._CodHrqSuper_hqi_J = Nothing
+			Me._CodCargoSuper_hqi_J = Nothing
+			Me._CodPesSuper_hqi_J = Nothing
 		End Sub
 		
 		''' <summary>

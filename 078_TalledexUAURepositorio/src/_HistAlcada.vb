@@ -1233,6 +1233,16 @@ Public MustInherit Class _HistAlcada
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_halc_J = Nothing
+            _Login_halc_J = Nothing
+            _Tipo_halc_J = Nothing
+            _Num_halc_J = Nothing
+            _Valor_halc_J = Nothing
+            _UsrAlt_halc_J = Nothing
+            _DtAlt_halc_J = Nothing
+            _TipoValor_halc_J = Nothing
+            _Obra_halc_J = Nothing
+            _NumAlc_halc_J = Nothing
         End Sub
 
         ''' <summary>

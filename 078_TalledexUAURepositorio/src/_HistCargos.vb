@@ -848,6 +848,12 @@ Public MustInherit Class _HistCargos
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_HCar_J = Nothing
+            Me._CodCargo_HCar_J = Nothing
+            Me._DataInicio_HCar_J = Nothing
+            Me._DataFim_HCar_J = Nothing
+            Me._UsrCad_HCar_J = Nothing
+            Me._DataCad_HCar_J = Nothing
 
         End Sub
 

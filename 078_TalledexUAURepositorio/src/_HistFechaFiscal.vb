@@ -1020,6 +1020,17 @@ Public MustInherit Class _HistFechaFiscal
 		Protected Sub ClearJoinConditions() 
 		    
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_hff_J = Nothing
+			Me._Tipo_hff_J = Nothing
+			Me._Data_hff_J = Nothing
+			Me._NumHist_hff_J = Nothing
+			Me._Status_hff_J = Nothing
+			Me._DataAlt_hff_J = Nothing
+			Me._UsrAlt_hff_J = Nothing
+			Me._ContabilSocietario_hff_J = Nothing
+			Me._EncerramentoAtividade_hff_J = Nothing
+			Me._ApuracaoContabil_hff_J = Nothing
+			Me._DataEncerramentoAtividade_hff_J = Nothing
 		    
 		End Sub
 		

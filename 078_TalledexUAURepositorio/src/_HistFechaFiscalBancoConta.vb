@@ -1345,6 +1345,16 @@ End Property
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumHist_hffbc_J = Nothing
+            Me._Empresa_hffbc_J = Nothing
+            Me._NumBanco_hffbc_J = Nothing
+            Me._TipoFef_hffbc_J = Nothing
+            Me._Data_hffbc_J = Nothing
+            Me._ContabilSocietario_hffbc_J = Nothing
+            Me._UsrCad_hffbc_J = Nothing
+            Me._DataAlt_hffbc_J = Nothing
+            Me._Status_hffbc_J = Nothing
+            Me._Conta_hffbc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -828,10 +828,56 @@ Partial Public MustInherit Class _HistFuncionario
         ''' Clears the JoinConditions.
         ''' </summary>
         Protected Sub ClearJoinConditions()
-            ' The cached per-column fields are not reset here. After a clear, properties such
-            ' as CPF_HistFunc keep returning the JoinCondition objects built before it, not
-            ' fresh ones.
+            ' The cached per-column fields are also reset here. After a clear, properties
+            ' such as CPF_HistFunc build fresh JoinCondition objects on their next read.
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_HistFunc_J = Nothing
+            Me._Num_HistFunc_J = Nothing
+            Me._Data_HistFunc_J = Nothing
+            Me._Empresa_HistFunc_J = Nothing
+            Me._Obra_HistFunc_J = Nothing
+            Me._DataAdmissao_HistFunc_J = Nothing
+            Me._DataDemissao_HistFunc_J = Nothing
+            Me._PisPasep_HistFunc_J = Nothing
+            Me._CPF_HistFunc_J = Nothing
+            Me._Nome_HistFunc_J = Nothing
+            Me._Matricula_HistFunc_J = Nothing
+            Me._Cargo_HistFunc_J = Nothing
+            Me._DataCargo_HistFunc_J = Nothing
+            Me._Funcao_HistFunc_J = Nothing
+            Me._DataNascimento_HistFunc_J = Nothing
+            Me._Situacao_HistFunc_J = Nothing
+            Me._DataSituacao_HistFunc_J = Nothing
+            Me._Departamento_HistFunc_J = Nothing
+            Me._MotivoDemissao_HistFunc_J = Nothing
+            Me._TipoVinculo_HistFunc_J = Nothing
+            Me._Salario_HistFunc_J = Nothing
+            Me._DataSalario_HistFunc_J = Nothing
+            Me._Sexo_HistFunc_J = Nothing
+            Me._NomeMae_HistFunc_J = Nothing
+            Me._RegistroDoc_HistFunc_J = Nothing
+            Me._OrgaoEmissorDoc_HistFunc_J = Nothing
+            Me._NacaoDoc_HistFunc_J = Nothing
+            Me._UFDoc_HistFunc_J = Nothing
+            Me._DataDoc_HistFunc_J = Nothing
+            Me._Email_HistFunc_J = Nothing
+            Me._NumBanco_HistFunc_J = Nothing
+            Me._Agencia_HistFunc_J = Nothing
+            Me._Conta_HistFunc_J = Nothing
+            Me._DigitoConta_HistFunc_J = Nothing
+            Me._Endereco_HistFunc_J = Nothing
+            Me._NumEnd_HistFunc_J = Nothing
+            Me._ComplementoEnd_HistFunc_J = Nothing
+            Me._SetorEnd_HistFunc_J = Nothing
+            Me._CidadeEnd_HistFunc_J = Nothing
+            Me._NacaoEnd_HistFunc_J = Nothing
+            Me._UFEnd_HistFunc_J = Nothing
+            Me._CepEnd_HistFunc_J = Nothing
+            Me._FoneResidencial_HistFunc_J = Nothing
+            Me._FoneCelular_HistFunc_J = Nothing
+            Me._EstadoCivil_HistFunc_J = Nothing
+            Me._DataAlt_HistFunc_J = Nothing
+            Me._UsrAlt_HistFunc_J = Nothing
         End Sub
 
 

@@ -990,6 +990,14 @@ Protected Overrides Function GetInsertCommand() As UAUADODB.Command
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_hih_J = Nothing
+            Me._Tipo_hih_J = Nothing
+            Me._Empresa_hih_J = Nothing
+            Me._Status_hih_J = Nothing
+            Me._Resultado_hih_J = Nothing
+            Me._DataInicio_hih_J = Nothing
+            Me._DataFim_hih_J = Nothing
+            Me._UsrCad_hih_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -335,6 +335,25 @@ Partial Public MustInherit Class _HistItensControleFisicoOrcamento
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_hicfo_J = Nothing
+            _EmpresaOrc_hicfo_J = Nothing
+            _ObraOrc_hicfo_J = Nothing
+            _CodOrc_hicfo_J = Nothing
+            _CodInsCompra_hicfo_J = Nothing
+            _CodInsOrcado_hicfo_J = Nothing
+            _CategoriaCompra_hicfo_J = Nothing
+            _CategoriaOrcada_hicfo_J = Nothing
+            _TipoControle_hicfo_J = Nothing
+            _Quantidade_hicfo_J = Nothing
+            _QuantidadeVinculada_hicfo_J = Nothing
+            _QuantidadeEmPedido_hicfo_J = Nothing
+            _QuantidadeCompras_hicfo_J = Nothing
+            _QuantidadeEmContrato_hicfo_J = Nothing
+            _Motivo_hicfo_J = Nothing
+            _Usuario_hicfo_J = Nothing
+            _Data_hicfo_J = Nothing
+            _NumeroControle_hicfo_J = Nothing
+            _CodUnOrcada_hicfo_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

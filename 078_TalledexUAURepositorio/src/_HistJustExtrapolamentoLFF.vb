@@ -1188,6 +1188,16 @@ Public MustInherit Class _HistJustExtrapolamentoLFF
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_histEx_J = Nothing
+            Me._NumIcfo_histEx_J = Nothing
+            Me._NumJusAp_histEx_J = Nothing
+            Me._QtdeValorOrcado_histEx_J = Nothing
+            Me._QtdeValorVinculado_histEx_J = Nothing
+            Me._QtdeValorExtrapolado_histEx_J = Nothing
+            Me._Saldo_histEx_J = Nothing
+            Me._PorcConsumida_histEx_J = Nothing
+            Me._TipoControle_histEx_J = Nothing
+            Me._Origem_histEx_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _HistJustExtrapolamentoLFF.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As DAL.JoinCondition

@@ -2501,6 +2501,25 @@ Public MustInherit Class _HistLicencaFunc
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.joinconditions.Clear()
+            _NumCapRH_HLF_J = Nothing
+            _NumLF_HLF_J = Nothing
+            _Tipo_HLF_J = Nothing
+            _DataCad_HLF_J = Nothing
+            _DataIni_HLF_J = Nothing
+            _DataRet_HLF_J = Nothing
+            _Observacao_HLF_J = Nothing
+            _UsrCad_HLF_J = Nothing
+            _TipoAcidente_HLF_J = Nothing
+            _QtdeDiasAfast_HLF_J = Nothing
+            _CodCID_HLF_J = Nothing
+            _TipoCesSind_HLF_J = Nothing
+            _CnpjCesSind_HLF_J = Nothing
+            _InfOnusRemun_HLF_J = Nothing
+            _IndEfRetroativo_HLF_J = Nothing
+            _InicioEstab_HLF_J = Nothing
+            _TerminoEstab_HLF_J = Nothing
+            _DataAltMot_HLF_J = Nothing
+            _NumMotL_HLF_J = Nothing
         End Sub
 
         ''' <summary>

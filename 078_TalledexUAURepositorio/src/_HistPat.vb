@@ -1609,6 +1609,16 @@ Public MustInherit Class _HistPat
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._DataAquis_HistPat_J = Nothing
+            Me._UsrCad_HistPat_J = Nothing
+            Me._DataCad_HistPat_J = Nothing
+            Me._Anexos_HistPat_J = Nothing
+            Me._NumPat_HistPat_J = Nothing
+            Me._Empresa_HistPat_J = Nothing
+            Me._NumProc_HistPat_J = Nothing
+            Me._Obra_HistPat_J = Nothing
+            Me._CodIns_HistPat_J = Nothing
+            Me._Num_HistPat_J = Nothing
         End Sub
 
         ''' <summary>

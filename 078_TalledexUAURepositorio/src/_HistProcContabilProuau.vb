@@ -552,6 +552,10 @@ Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_hpcp_J = Nothing
+            Me._DataInicio_hpcp_J = Nothing
+            Me._DataFim_hpcp_J = Nothing
+            Me._UsrCad_hpcp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

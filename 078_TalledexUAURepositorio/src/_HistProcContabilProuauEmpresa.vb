@@ -515,6 +515,14 @@ End Class
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Num_hpcpe_J = Nothing
+            _Empresa_hpcpe_J = Nothing
+            _Status_hpcpe_J = Nothing
+            _DataInicio_hpcpe_J = Nothing
+            _DataFim_hpcpe_J = Nothing
+            _Execucoes_hpcpe_J = Nothing
+            _MesInicial_hpcpe_J = Nothing
+            _MesFinal_hpcpe_J = Nothing
 
         End Sub
 

@@ -978,6 +978,12 @@ Public MustInherit Class _HistSincronizacaoOrcaPlan
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Num_hsop_J = Nothing
+			_Empresa_hsop_J = Nothing
+			_Obra_hsop_J = Nothing
+			_NumOrca_hsop_J = Nothing
+			_UsrAlt_hsop_J = Nothing
+			_DataAlt_hsop_J = Nothing
 
 		End Sub
 

@@ -846,6 +846,15 @@ Public MustInherit Class _HistStatusPerson
 
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _NumProd_hst_J = Nothing
+        _Empresa_hst_J = Nothing
+        _NumPer_hst_J = Nothing
+        _Num_hst_J = Nothing
+        _Login_hst_J = Nothing
+        _DtAlt_hst_J = Nothing
+        _UltStatus_hst_J = Nothing
+        _Obs_hst_J = Nothing
+        _NumCategStatus_hst_J = Nothing
     End Sub
     
     Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

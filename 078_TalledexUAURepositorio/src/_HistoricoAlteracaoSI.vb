@@ -1600,6 +1600,25 @@ Public MustInherit Class _HistoricoAlteracaoSI
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_hsi_J = Nothing
+            Me._Obra_hsi_J = Nothing
+            Me._Prod_hsi_J = Nothing
+            Me._Contrato_hsi_J = Nothing
+            Me._Item_hsi_J = Nothing
+            Me._Comp_hsi_J = Nothing
+            Me._Ins_hsi_J = Nothing
+            Me._Mes_hsi_J = Nothing
+            Me._Num_hsi_J = Nothing
+            Me._DataAlt_hsi_J = Nothing
+            Me._ValorSiAnt_hsi_J = Nothing
+            Me._ValorSiAtual_hsi_J = Nothing
+            Me._UsrAlt_hsi_J = Nothing
+            Me._Origem_hsi_J = Nothing
+            Me._QtdeServAnt_hsi_J = Nothing
+            Me._CoefAnt_hsi_J = Nothing
+            Me._PrecoAnt_hsi_J = Nothing
+            Me._ProdEqAnt_hsi_J = Nothing
+            Me._NumIsap_hsi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

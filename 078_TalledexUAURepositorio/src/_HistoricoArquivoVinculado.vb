@@ -1422,6 +1422,14 @@ Public MustInherit Class _HistoricoArquivoVinculado
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_harq_J = Nothing
+            Me._Identificador_harq_J = Nothing
+            Me._Empresa_harq_J = Nothing
+            Me._Acao_harq_J = Nothing
+            Me._Caminho_harq_J = Nothing
+            Me._UsrCad_harq_J = Nothing
+            Me._DataCad_harq_J = Nothing
+            Me._Origem_harq_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

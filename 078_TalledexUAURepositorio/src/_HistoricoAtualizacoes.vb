@@ -1345,6 +1345,15 @@ Public MustInherit Class _HistoricoAtualizacoes
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me.Num_hista_J = Nothing
+            Me.Objeto_hista_J = Nothing
+            Me.TipoAcao_hista_J = Nothing
+            Me.Versao_hista_J = Nothing
+            Me.Computador_hista_J = Nothing
+            Me.UsuarioAD_hista_J = Nothing
+            Me.UsuarioUAU_hista_J = Nothing
+            Me.DataAtualizacao_hista_J = Nothing
+            Me.NumHvbd_hista_J = Nothing
 
         End Sub
 

@@ -996,6 +996,19 @@ Public MustInherit Class _HistoricoCargoEmpresa
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_HCarEmp_J = Nothing
+			_CodCargo_HCarEmp_J = Nothing
+			_CodEmp_HCarEmp_J = Nothing
+			_Descr_HCarEmp_J = Nothing
+			_DataInicio_HCarEmp_J = Nothing
+			_DataTermino_HCarEmp_J = Nothing
+			_CodCbo_HCarEmp_J = Nothing
+			_AtInat_HCarEmp_J = Nothing
+			_Anexos_HCarEmp_J = Nothing
+			_UsrAlt_HCarEmp_J = Nothing
+			_DataAlt_HCarEmp_J = Nothing
+			_CodEvento_HCarEmp_J = Nothing
+			_Acao_HCarEmp_J = Nothing
 		End Sub
 
 		''' <summary>

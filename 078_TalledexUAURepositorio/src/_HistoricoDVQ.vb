@@ -1391,6 +1391,15 @@ Public MustInherit Class _HistoricoDVQ
 
            Protected Sub ClearJoinConditions()
                _joinparameter.JoinConditions.Clear()
+               _Num_hdvq_J = Nothing
+               _Empresa_hdvq_J = Nothing
+               _Obra_hdvq_J = Nothing
+               _Processo_hdvq_J = Nothing
+               _Parcela_hdvq_J = Nothing
+               _ValorConf_hdvq_J = Nothing
+               _AcaoConf_hdvq_J = Nothing
+               _DataAlter_hdvq_J = Nothing
+               _UserAlter_hdvq_J = Nothing
            End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter,Optional ByVal Operand As WhereParameter.Operand=WhereParameter.Operand.Equal) As JoinCondition

@@ -1862,6 +1862,18 @@ Public MustInherit Class _HistoricoDtEntrega
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_HDt_J = Nothing
+            Me._Obra_HDt_J = Nothing
+            Me._NumOC_HDt_J = Nothing
+            Me._NumProc_HDt_J = Nothing
+            Me._DataEntrega_HDt_J = Nothing
+            Me._Anexos_HDt_J = Nothing
+            Me._UsrAlt_HDt_J = Nothing
+            Me._DataAlt_HDt_J = Nothing
+            Me._DataRealEnt_HDt_J = Nothing
+            Me._UsrRealEnt_HDT_J = Nothing
+            Me._Num_HDt_J = Nothing
+            Me._DataConf_HDT_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1585,6 +1585,19 @@ Public Class JoinClause
    
    Protected Sub ClearJoinConditions()
        _joinparameter.JoinConditions.Clear()
+       _Num_HistEmpEst_J = Nothing
+       _CodEmp_HistEmpEst_J = Nothing
+       _CodObr_HistEmpEst_J = Nothing
+       _DataInicio_HistEmpEst_J = Nothing
+       _DataTermino_HistEmpEst_J = Nothing
+       _Acao_HistEmpEst_J = Nothing
+       _Historico_HistEmpEst_J = Nothing
+       _CodEvento_HistEmpEst_J = Nothing
+       _TipoEvento_HistEmpEst_J = Nothing
+       _Origem_HistEmpEst_J = Nothing
+       _DataAlt_HistEmpEst_J = Nothing
+       _UsrAlt_HistEmpEst_J = Nothing
+       _IdRegistro_HistEmpEst_J = Nothing
    End Sub
    
    Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause                                    , ByVal ColumnParameter As Parameter                                     , Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1580,6 +1580,17 @@ Public MustInherit Class _HistoricoEntrega
    		''' </summary>
    		Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Hen_J = Nothing
+            _NumIns_Hen_J = Nothing
+            _Entrega_Hen_J = Nothing
+            _NumOC_Hen_J = Nothing
+            _Obra_Hen_J = Nothing
+            _DtAtividade_Hen_J = Nothing
+            _Qtde_Hen_J = Nothing
+            _NumProc_Hen_J = Nothing
+            _Usuario_Hen_J = Nothing
+            _QtdeCancelada_Hen_J = Nothing
+            _Preco_Hen_J = Nothing
         End Sub
    	
 		''' <summary>

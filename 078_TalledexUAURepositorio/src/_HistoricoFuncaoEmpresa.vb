@@ -1457,6 +1457,19 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_HFunEmp_J = Nothing
+            _NumFunc_HFunEmp_J = Nothing
+            _CodEmp_HFunEmp_J = Nothing
+            _Descricao_HFunEmp_J = Nothing
+            _CodCbo_HFunEmp_J = Nothing
+            _DataInicio_HFunEmp_J = Nothing
+            _DataTermino_HFunEmp_J = Nothing
+            _AtInat_HFunEmp_J = Nothing
+            _UsrAlt_HFunEmp_J = Nothing
+            _DataAlt_HFunEmp_J = Nothing
+            _Acao_HFunEmp_J = Nothing
+            _Anexos_HFunEmp_J = Nothing
+            _CodEvento_HFunEmp_J = Nothing
         End Sub
 
 

@@ -587,10 +587,18 @@ Public MustInherit Class _HistoricoItensSolicitacao
 
 		''' <summary>
 		''' Removes every condition of this join, including ones created through the column
-		''' properties. The cached JoinCondition fields above still point to the removed objects.
+		''' properties. The cached JoinCondition fields above are set back to Nothing too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_his_J = Nothing
+			_NumIsap_his_J = Nothing
+			_DataAlt_his_J = Nothing
+			_CoefAprovadoAnt_his_J = Nothing
+			_PrecoAprovadoAnt_his_J = Nothing
+			_CoefAprovadoPos_his_J = Nothing
+			_PrecoAprovadoPos_his_J = Nothing
+			_UsrAlt_his_J = Nothing
 		End Sub
 
         ''' <summary>

@@ -1884,6 +1884,30 @@ Public MustInherit Class _HistoricoJornTrabEmp
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_HJornTrabEmp_J = Nothing
+            _NumJorn_HJornTrabEmp_J = Nothing
+            _CodEmp_HJornTrabEmp_J = Nothing
+            _Desc_HJornTrabEmp_J = Nothing
+            _TipoJornada_HJornTrabEmp_J = Nothing
+            _DescTipoJornada_HJornTrabEmp_J = Nothing
+            _EntraJornada_HJornTrabEmp_J = Nothing
+            _SaidaJornada_HJornTrabEmp_J = Nothing
+            _DurJornadaHor_HJornTrabEmp_J = Nothing
+            _VariacaoEntrada_HJornTrabEmp_J = Nothing
+            _VariacaoSaida_HJornTrabEmp_J = Nothing
+            _DurJornadaMin_HJornTrabEmp_J = Nothing
+            _TipoIntervalo_HJornTrabEmp_J = Nothing
+            _InicioIntervalo_HJornTrabEmp_J = Nothing
+            _TerminoIntervalo_HJornTrabEmp_J = Nothing
+            _DurIntervaloHor_HJornTrabEmp_J = Nothing
+            _DurIntervaloMin_HJornTrabEmp_J = Nothing
+            _DataAlt_HJornTrabEmp_J = Nothing
+            _UsrAlt_HJornTrabEmp_J = Nothing
+            _PerHorFlexivel_HJornTrabEmp_J = Nothing
+            _DataInicio_HJornTrabEmp_J = Nothing
+            _DataTermino_HJornTrabEmp_J = Nothing
+            _CodEvento_HJornTrabEmp_J = Nothing
+            _Acao_HJornTrabEmp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _HistoricoJornTrabEmp.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

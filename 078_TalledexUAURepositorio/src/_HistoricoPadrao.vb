@@ -1139,6 +1139,12 @@ Public MustInherit Class _HistoricoPadrao
 
         Protected Sub ClearJoinConditions() 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_cger_J = Nothing
+            Me._Desc_cger_J = Nothing
+            Me._Anexos_Cger_J = Nothing
+            Me._UsrCad_cger_J = Nothing
+            Me._DataCad_cger_J = Nothing
+            Me._Tipo_cger_J = Nothing
         End Sub
 
         ''' <summary>

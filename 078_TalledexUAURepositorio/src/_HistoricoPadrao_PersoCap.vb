@@ -1325,6 +1325,15 @@ Public MustInherit Class _HistoricoPadrao_PersoCap
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodigoCger_CgerPer_J = Nothing
+            Me._EmpresaPer_CgerPer_J = Nothing
+            Me._CapPer_CgerPer_J = Nothing
+            Me._ProvRealPer_CgerPer_J = Nothing
+            Me._EtapaPer_CgerPer_J = Nothing
+            Me._CredDebPer_CgerPer_J = Nothing
+            Me._CodIdPer_CgerPer_J = Nothing
+            Me._AnoPer_CgerPer_J = Nothing
+            Me._TipoCger_CgerPer_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

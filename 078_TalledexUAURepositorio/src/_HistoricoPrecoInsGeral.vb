@@ -917,6 +917,14 @@ Partial Public MustInherit Class _HistoricoPrecoInsGeral
 
     Protected Sub ClearJoinConditions()
       _joinparameter.JoinConditions.Clear()
+      _Num_hpig_J = Nothing
+      _PrecoAnt_hpig_J = Nothing
+      _PrecoPos_hpig_J = Nothing
+      _DataAlt_hpig_J = Nothing
+      _Origem_hpig_J = Nothing
+      _DescrOrigem_hpig_J = Nothing
+      _UsrAlt_hpig_J = Nothing
+      _CodIns_hpig_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1233,6 +1233,17 @@ Public MustInherit Class _HistoricoPrecoOrcamento
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_hpo_J = Nothing
+            Me._PrecoAnt_hpo_J = Nothing
+            Me._PrecoPos_hpo_J = Nothing
+            Me._DataAlt_hpo_J = Nothing
+            Me._Origem_hpo_J = Nothing
+            Me._DescrOrigem_hpo_J = Nothing
+            Me._UsrAlt_hpo_J = Nothing
+            Me._Empresa_hpo_J = Nothing
+            Me._Obra_hpo_J = Nothing
+            Me._CodOrc_hpo_J = Nothing
+            Me._CodIns_hpo_J = Nothing
         End Sub
 
         ''' <summary>

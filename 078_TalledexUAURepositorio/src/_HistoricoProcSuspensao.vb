@@ -719,6 +719,17 @@ Public MustInherit Class _HistoricoProcSuspensao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._NumProce_HProcSusp_J = Nothing
+			Me._NumSusp_HProcSusp_J = Nothing
+			Me._IndSuspensao_HProcSusp_J = Nothing
+			Me._DataDecisao_HProcSusp_J = Nothing
+			Me._IndDeposito_HProcSusp_J = Nothing
+			Me._DataAlt_HProcSusp_J = Nothing
+			Me._UsrAlt_HProcSusp_J = Nothing
+			Me._Anexos_HProcSusp_J = Nothing
+			Me._DataInicio_HProcSusp_J = Nothing
+			Me._DataTermino_HProcSusp_J = Nothing
+			Me._CodEvento_HProcSusp_J = Nothing
 		End sub
 
 		''' <summary>

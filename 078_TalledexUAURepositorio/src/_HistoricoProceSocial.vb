@@ -3176,11 +3176,34 @@ Public MustInherit Class _HistoricoProceSocial
 
 
         ''' <summary>
-        ''' Empties only the shared condition map. Conditions already returned by this
-        ''' instance's column properties stay cached in its _J fields.
+        ''' Empties the shared condition map and sets this instance's _J fields back
+        ''' to Nothing, so the column properties register new conditions on their next
+        ''' read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_HProce_J = Nothing
+            Me._Numero_HProce_J = Nothing
+            Me._TipoProc_HProce_J = Nothing
+            Me._NumProc_HProce_J = Nothing
+            Me._CodEmp_HProce_J = Nothing
+            Me._Descricao_HProce_J = Nothing
+            Me._Obs_HProce_J = Nothing
+            Me._DataIniValidade_HProce_J = Nothing
+            Me._DataFimValidade_HProce_J = Nothing
+            Me._IdVara_HProce_J = Nothing
+            Me._IndAutoria_HProce_J = Nothing
+            Me._AtInat_HProce_J = Nothing
+            Me._Anexos_HProce_J = Nothing
+            Me._IndMateriaProc_HProce_J = Nothing
+            Me._NacaoVara_HProce_J = Nothing
+            Me._UfVara_HProce_J = Nothing
+            Me._NumCidVara_HProce_J = Nothing
+            Me._DataAlt_HProce_J = Nothing
+            Me._UsrAlt_HProce_J = Nothing
+            Me._CodEvento_HProce_J = Nothing
+            Me._DataInicio_HProce_J = Nothing
+            Me._DataTermino_HProce_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _HistoricoProceSocial.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

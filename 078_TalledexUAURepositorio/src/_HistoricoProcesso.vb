@@ -1475,6 +1475,15 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_Hpro_J = Nothing
+		_Obra_Hpro_J = Nothing
+		_Codigo_Hpro_J = Nothing
+		_NumOc_Hpro_J = Nothing
+		_NumProc_Hpro_J = Nothing
+		_NumParc_Hpro_J = Nothing
+		_Preco_Hpro_J = Nothing
+		_DtAtividade_Hpro_J = Nothing
+		_Usuario_Hpro_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

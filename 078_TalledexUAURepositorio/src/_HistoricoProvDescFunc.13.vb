@@ -369,8 +369,8 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
 
         ''' <summary>
         ''' Each field holds what the same-named property returned on its first read, and
-        ''' Nothing means that property has not been read yet on this clause. Only the
-        ''' properties assign them, and ClearJoinConditions does not reset them.
+        ''' Nothing means that property has not been read yet on this clause. The
+        ''' properties assign them, and ClearJoinConditions sets them back to Nothing.
         ''' </summary>
         Dim _Num_PDFunc_J As Talledex.UAU.DAL.JoinCondition = Nothing
         Dim _CodProvDesc_PDFunc_J As Talledex.UAU.DAL.JoinCondition = Nothing
@@ -475,18 +475,88 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
 
         ''' <summary>
         ''' This empties the conditions of the shared JoinParameter, including those added
-        ''' through AddJoinCondition. The cached fields below are left as they are, so a column
-        ''' property read afterwards returns the same object as before and does not go through
-        ''' TearOff again.
+        ''' through AddJoinCondition. The cached fields below are also set back to Nothing, so
+        ''' a column property read afterwards goes through TearOff again.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_PDFunc_J = Nothing
+            _CodProvDesc_PDFunc_J = Nothing
+            _NumCapRH_PDFunc_J = Nothing
+            _CodEmp_PDFunc_J = Nothing
+            _Descricao_PDFunc_J = Nothing
+            _Tipo_PDFunc_J = Nothing
+            _TipoCalculo_PDFunc_J = Nothing
+            _QtdeValor_PDFunc_J = Nothing
+            _Porcentual_PDFunc_J = Nothing
+            _BaseCalculo_PDFunc_J = Nothing
+            _HoraExtraDSR_PDFunc_J = Nothing
+            _PorcDSR_PDFunc_J = Nothing
+            _RAIS_PDFunc_J = Nothing
+            _CategDirf_PDFunc_J = Nothing
+            _Rescisao_PDFunc_J = Nothing
+            _Irrf_PDFunc_J = Nothing
+            _Inss_PDFunc_J = Nothing
+            _Fgts_PDFunc_J = Nothing
+            _DecTerceiro_PDFunc_J = Nothing
+            _Ferias_PDFunc_J = Nothing
+            _PensaoAl_PDFunc_J = Nothing
+            _ContSindical_PDFunc_J = Nothing
+            _BaseAdtoQuinz_PDFunc_J = Nothing
+            _AtInat_PDFunc_J = Nothing
+            _VerbaIrrf_PDFunc_J = Nothing
+            _VerbaDec_PDFunc_J = Nothing
+            _VerbaInss_PDFunc_J = Nothing
+            _Fixo_PDFunc_J = Nothing
+            _ValorLimite_PDFunc_J = Nothing
+            _ValorExterno_PDFunc_J = Nothing
+            _Instituto_PDFunc_J = Nothing
+            _UsrCad_PDFunc_J = Nothing
+            _DataCad_PDFunc_J = Nothing
+            _CodEntidade_PDFunc_J = Nothing
+            _Cap_PDFunc_J = Nothing
+            _UsrAlt_PDFunc_J = Nothing
+            _DataAlt_PDFunc_J = Nothing
+            _Retencao_PDFunc_J = Nothing
+            _CodTv_PDFunc_J = Nothing
+            _CodPesFav_PDFunc_J = Nothing
+            _ChequeNominal_PDFunc_J = Nothing
+            _DiasTrab_PDFunc_J = Nothing
+            _CodEventoRes_PDFunc_J = Nothing
+            _CodEventoPonto_PDFunc_J = Nothing
+            _Anexos_PDFunc_J = Nothing
+            _Salario_PDFunc_J = Nothing
+            _Natureza_PDFunc_J = Nothing
+            _NumProcINSS_PDFunc_J = Nothing
+            _NumProcIRRF_PDFunc_J = Nothing
+            _NumProcFGTS_PDFunc_J = Nothing
+            _VerbaIrrfPlr_PDFunc_J = Nothing
+            _DiasHoras_PDFunc_J = Nothing
+            _CodIncINSS_PDFunc_J = Nothing
+            _CodIncIRRF_PDFunc_J = Nothing
+            _CodIncFGTS_PDFunc_J = Nothing
+            _ExtensaoDecisao_PDFunc_J = Nothing
+            _InicioValidade_PDFunc_J = Nothing
+            _TerminoValidade_PDFunc_J = Nothing
+            _DiasTrabDescFolha_PDFunc_J = Nothing
+            _DiasTrabDescAdiant_PDFunc_J = Nothing
+            _DiasTrabDescRescisao_PDFunc_J = Nothing
+            _CapEstorno_PDFunc_J = Nothing
+            _Observacao_PDFunc_J = Nothing
+            _DataInicio_PDFunc_J = Nothing
+            _DataTermino_PDFunc_J = Nothing
+            _Acao_PDFunc_J = Nothing
+            _CodEvento_PDFunc_J = Nothing
+            _Alocacao_PDFunc_J = Nothing
+            _AlocacaoDiasTrabDesc_PDFunc_J = Nothing
+            _TipoHistorico_PDFunc_J = Nothing
+            _IncImp_PDFunc_J = Nothing
         End Sub
 
         ''' <summary>
         ''' The first read fetches the condition from TearOff and keeps it. Later reads return
         ''' that same object without calling TearOff again, so whatever TearOff does for this
-        ''' column happens at most once per clause.
+        ''' column happens at most once per clause between calls to ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property Num_PDFunc() As Talledex.UAU.DAL.JoinCondition
             Get

@@ -304,11 +304,11 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
         ''' </summary>
         Public ReadOnly Property Rescisao_PDFunc() As Talledex.UAU.DAL.JoinCondition
             Get
-                ' The condition is cached in _Rescisao_PDFunc_J on the first read and never
-                ' refreshed. If the clause behind TearOff later drops or replaces its
-                ' condition for this field, this property still returns the old instance. If
-                ' TearOff returns Nothing, nothing is cached and the next read asks TearOff
-                ' again.
+                ' The condition is cached in _Rescisao_PDFunc_J on the first read and kept
+                ' until ClearJoinConditions sets it back to Nothing. If the clause behind
+                ' TearOff otherwise drops or replaces its condition for this field, this
+                ' property still returns the old instance. If TearOff returns Nothing,
+                ' nothing is cached and the next read asks TearOff again.
                 If _Rescisao_PDFunc_J Is Nothing Then
                     _Rescisao_PDFunc_J = TearOff.Rescisao_PDFunc
                 End If

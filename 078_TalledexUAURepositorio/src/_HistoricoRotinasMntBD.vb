@@ -721,6 +721,10 @@ Public MustInherit Class _HistoricoRotinasMntBD
 
 		Protected Sub ClearJoinConditions()
 			 Me._joinparameter.JoinConditions.Clear()
+			 Me._NumHvbd_hrmb_J = Nothing
+			 Me._NomeManutencao_hrmb_J = Nothing
+			 Me._StatusExecucao_hrmb_J = Nothing
+			 Me._QuebraCompatibilidade_hrmb_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition( FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -574,6 +574,13 @@ Public MustInherit Class _HorarioSemanaFixa
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_HorSF_J = Nothing
+            _NumHorTr_HorSF_J = Nothing
+            _Dia_HorSF_J = Nothing
+            _TipoDia_HorSF_J = Nothing
+            _NumJorTr_HorSF_J = Nothing
+            _UsrAlt_HorSF_J = Nothing
+            _DataAlt_HorSF_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

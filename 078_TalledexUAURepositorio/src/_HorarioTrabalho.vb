@@ -494,6 +494,15 @@ Public MustInherit Class _HorarioTrabalho
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_HorTr_J = Nothing
+            _Desc_HorTr_J = Nothing
+            _TipoJorna_HorTr_J = Nothing
+            _HorNoturDiaria_HorTr_J = Nothing
+            _RegimeRevezamento_HorTr_J = Nothing
+            _DescReduzida_HorTr_J = Nothing
+            _Observacao_HorTr_J = Nothing
+            _UsrAlt_HorTr_J = Nothing
+            _DataAlt_HorTr_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 

@@ -1253,6 +1253,17 @@ Public MustInherit Class _InadimpEtapa
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumIep_ine_J = Nothing
+            _Num_ine_J = Nothing
+            _NumIeg_ine_J = Nothing
+            _DataInicio_ine_J = Nothing
+            _DataFim_ine_J = Nothing
+            _AtInat_ine_J = Nothing
+            _UsrCad_ine_J = Nothing
+            _UsrResp_ine_J = Nothing
+            _UsrFinalizou_ine_J = Nothing
+            _Descr_ine_J = Nothing
+            _Pendente_ine_J = Nothing
         End Sub
 
         ''' <summary>

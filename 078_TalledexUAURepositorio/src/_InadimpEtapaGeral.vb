@@ -991,6 +991,13 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._Num_ieg_J = Nothing
+Me._DiasAtraso_ieg_J = Nothing
+Me._TituloEtapa_ieg_J = Nothing
+Me._Descr_ieg_J = Nothing
+Me._UsrCad_ieg_J = Nothing
+Me._DataCad_ieg_J = Nothing
+Me._AtInat_ieg_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal [Operand] As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -702,6 +702,11 @@ Public MustInherit Class _InadimpEtapaGeralObs
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumIeg_igo_J = Nothing
+            _Num_igo_J = Nothing
+            _Obs_igo_J = Nothing
+            _DataCad_igo_J = Nothing
+            _UsrCad_igo_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( byVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.EQUAL) As JoinCondition

@@ -1250,11 +1250,17 @@ Public MustInherit Class _InadimpEtapaObs
 		End Sub
 
 		''' <summary>
-		''' Clears the conditions held by the JoinParameter, but not this wrapper's cached
-		''' properties.
+		''' Clears the conditions held by the JoinParameter and sets this wrapper's cached
+		''' properties back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumIep_ino_J = Nothing
+			Me._NumIne_ino_J = Nothing
+			Me._Num_ino_J = Nothing
+			Me._Obs_ino_J = Nothing
+			Me._DataCad_ino_J = Nothing
+			Me._UsrCad_ino_J = Nothing
 		End Sub
 
 		''' <summary>

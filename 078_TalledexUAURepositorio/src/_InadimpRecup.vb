@@ -1271,6 +1271,16 @@ Public MustInherit Class _InadimpRecup
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_iep_J = Nothing
+            _Empresa_iep_J = Nothing
+            _Obra_iep_J = Nothing
+            _NumVend_iep_J = Nothing
+            _NumParc_iep_J = Nothing
+            _TipoPrc_iep_J = Nothing
+            _NumParcGer_iep_J = Nothing
+            _DataCad_iep_J = Nothing
+            _UsrCad_iep_J = Nothing
+            _Status_iep_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _InadimpRecup.JoinClause, _

@@ -379,6 +379,9 @@ Public MustInherit Class _InconsistenciasDeTela
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Campo_IDT_J = Nothing
+			Me._Mensagem_IDT_J = Nothing
+			Me._ValorCorreto_IDT_J = Nothing
 		End Sub
 
 

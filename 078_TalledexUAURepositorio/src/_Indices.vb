@@ -1942,6 +1942,21 @@ Public MustInherit Class _Indices
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_idx_J = Nothing
+            Me._Descr_idx_J = Nothing
+            Me._Tipo_idx_J = Nothing
+            Me._IntSing_idx_J = Nothing
+            Me._IntPl_idx_J = Nothing
+            Me._FracSing_idx_J = Nothing
+            Me._FracPl_idx_J = Nothing
+            Me._AtInat_idx_J = Nothing
+            Me._Anexos_idx_J = Nothing
+            Me._DataCad_idx_J = Nothing
+            Me._UsrCad_idx_J = Nothing
+            Me._DeParaWebService_idx_J = Nothing
+            Me._DiasCarenciaFechamento_idx_J = Nothing
+            Me._AtualizaAutomatico_idx_J = Nothing
+            Me._TipoIndice_idx_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1739,10 +1739,23 @@ Public MustInherit Class _InfoUAUAgendamento
 
         ''' <summary>
         ''' Clears the conditions stored in the JoinParameter. The _J fields of this instance
-        ''' keep any conditions they already hold.
+        ''' are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Iagd_J = Nothing
+            _Descr_Iagd_J = Nothing
+            _CodTVenc_Iagd_J = Nothing
+            _TipoSubFreq_Iagd_J = Nothing
+            _IntervaloSubFreq_Iagd_J = Nothing
+            _DataInicio_Iagd_J = Nothing
+            _DataFim_Iagd_J = Nothing
+            _HoraInicio_Iagd_J = Nothing
+            _HoraFim_Iagd_J = Nothing
+            _UsrCad_Iagd_J = Nothing
+            _DataCad_Iagd_J = Nothing
+            _AtInat_Iagd_J = Nothing
+            _DataUltimaExec_Iagd_J = Nothing
         End Sub
 
         ''' <summary>

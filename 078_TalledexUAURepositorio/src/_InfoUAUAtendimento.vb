@@ -894,6 +894,9 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._NumIAgd_Iatd_J = Nothing
+		Me._NumCategComent_Iatd_J = Nothing
+		Me._CampoCodPes_Iatd_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(Byval FromJoinClause as JoinClause, Byval ColumnParameter As Parameter, Optional Byval Operand As WhereParameter.Operand=WhereParameter.Operand.Equal) As JoinCondition

@@ -732,6 +732,9 @@ Public MustInherit Class _InfoUAUConsultaGeral
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCgr_Icons_J = Nothing
+            _IntExtCgr_Icons_J = Nothing
+            _NumIAgd_Icons_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter,

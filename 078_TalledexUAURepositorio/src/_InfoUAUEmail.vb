@@ -1512,6 +1512,15 @@ Public MustInherit Class _InfoUAUEmail
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumIAgd_Imail_J = Nothing
+			Me._Assunto_Imail_J = Nothing
+			Me._Mensagem_Imail_J = Nothing
+			Me._DestEmail_Imail_J = Nothing
+			Me._DestEmailCampo_Imail_J = Nothing
+			Me._EnviarTabDados_Imail_J = Nothing
+			Me._FiltrarRegistros_Imail_J = Nothing
+			Me._AgruparRegistros_Imail_J = Nothing
+			Me._EnviarSemRegistros_Imail_J = Nothing
 		End Sub
 
 

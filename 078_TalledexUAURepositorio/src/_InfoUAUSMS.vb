@@ -624,6 +624,11 @@ Public MustInherit Class _InfoUAUSMS
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumIAgd_Isms_J = Nothing
+			_Mensagem_psms_J = Nothing
+			_DataHoraEnvio_psms_J = Nothing
+			_NumCelular_psms_J = Nothing
+			_CampoCelular_psms_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _InfoUAUSMS.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As UAU.DAL.JoinCondition

@@ -1443,6 +1443,15 @@ Public MustInherit Class _InfoUAUSmtp
 		' Limpa todas as condições do Join
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear
+			_Num_Iuausmtp_J = Nothing
+			_Servidor_Iuausmtp_J = Nothing
+			_Usuario_Iuausmtp_J = Nothing
+			_Senha_Iuausmtp_J = Nothing
+			_Porta_Iuausmtp_J = Nothing
+			_UsarSSL_Iuausmtp_J = Nothing
+			_TipoEnvio_Iuausmtp_J = Nothing
+			_Token_Iuausmtp_J = Nothing
+			_Remetente_Iuausmtp_J = Nothing
 		End Sub
 
 		' Função que gera uma condiçãodo Join ,compara campo da tabela Join com a tabela que está sendo consultada

@@ -871,6 +871,10 @@ Public MustInherit Class _InfoUAUTabDadosEmail : Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear
+            Me._NumIagd_ITabCons_J = Nothing
+            Me._Num_ITabcons_J = Nothing
+            Me._Coluna_ITabCons_J = Nothing
+            Me._Alias_ITabCons_J = Nothing
         End Sub
 
 

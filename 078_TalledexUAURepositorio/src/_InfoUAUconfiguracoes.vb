@@ -2120,10 +2120,25 @@ Public MustInherit Class _InfoUAUconfiguracoes
         End Sub
         ''' <summary>
         ''' This clears the conditions on the JoinParameter itself. The _J fields cached in this
-        ''' wrapper keep their old references.
+        ''' wrapper are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Remetente_IuauConf_J = Nothing
+            _Operador_IUAUConf_J = Nothing
+            _ServidorSmtp_IUAUConf_J = Nothing
+            _UsuarioSMTP_IUAUConf_J = Nothing
+            _SenhaSMTP_IUAUConf_J = Nothing
+            _PortaSMTP_IUAUConf_J = Nothing
+            _IPProxy_IUAUConf_J = Nothing
+            _PortaProxy_IUAUConf_J = Nothing
+            _UsuarioProxy_IUAUConf_J = Nothing
+            _SenhaProxy_IUAUConf_J = Nothing
+            _OperadoraSMS_IUAUConf_J = Nothing
+            _UsuarioTWW_IUAUConf_J = Nothing
+            _SenhaTWW_IUAUConf_J = Nothing
+            _UsarSSL_IUAUConf_J = Nothing
+            _TelefoneVirtual_IUAUConf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

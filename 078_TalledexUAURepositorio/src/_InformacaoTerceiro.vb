@@ -626,6 +626,14 @@ End Sub
 
                    Protected Sub ClearJoinConditions()
                        Me._joinparameter.JoinConditions.Clear
+                       Me._Num_InfoTer_J = Nothing
+                       Me._CodTerc_InfoTer_J = Nothing
+                       Me._Desc_InfoTer_J = Nothing
+                       Me._Valor_InfoTer_J = Nothing
+                       Me._NumLotTrib_InfoTer_J = Nothing
+                       Me._NumProce_InfoTer_J = Nothing
+                       Me._DtAlteracao_InfoTer_J = Nothing
+                       Me._UsrAlt_InfoTer_J = Nothing
                    End Sub
 
                    Public Overloads Function AddJoinCondition(FromJoinClause As JoinClause, _

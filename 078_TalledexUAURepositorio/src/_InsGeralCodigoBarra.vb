@@ -1003,6 +1003,12 @@ Public MustInherit Class _InsGeralCodigoBarra
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodIns_InsBarra_J = Nothing
+            Me._CodMarca_InsBarra_J = Nothing
+            Me._CodigoBarra_InsBarra_J = Nothing
+            Me._Anexos_InsBarra_J = Nothing
+            Me._UsrAlt_InsBarra_J = Nothing
+            Me._DataAlt_InsBarra_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _InsGeralCodigoBarra.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

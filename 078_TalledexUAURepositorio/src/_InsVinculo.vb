@@ -1701,6 +1701,17 @@ Public MustInherit Class _InsVinculo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_iv_J = Nothing
+            Me._Obra_iv_J = Nothing
+            Me._CodIns_Iv_J = Nothing
+            Me._RecOrVend_Iv_J = Nothing
+            Me._Contrato_Iv_J = Nothing
+            Me._Produto_Iv_J = Nothing
+            Me._VincData_Iv_J = Nothing
+            Me._Data_Iv_J = Nothing
+            Me._EmpresaVinc_Iv_J = Nothing
+            Me._ObraVinc_Iv_J = Nothing
+            Me._ItemVinc_iv_J = Nothing
         End Sub
 
         ''' <summary>

@@ -898,6 +898,14 @@ Public MustInherit Class _InsalubAposentFunc
 		End Sub
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_InsApFunc_J = Nothing
+			Me._DataInicio_InsApFunc_J = Nothing
+			Me._DataTermino_InsApFunc_J = Nothing
+			Me._Anexos_InsApFunc_J = Nothing
+			Me._InsalPeric_InsApFunc_J = Nothing
+			Me._AposentEsp_InsApFunc_J = Nothing
+			Me._DataAlt_InsApFunc_J = Nothing
+			Me._UsrAlt_InsApFunc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, _

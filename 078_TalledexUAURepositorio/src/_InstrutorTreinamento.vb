@@ -1204,6 +1204,12 @@ End Class
         End Sub
         Protected Overloads Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Emp_InstTr_J = Nothing
+            Me._NumSol_InstTr_J = Nothing
+            Me._CodPes_InstTr_J = Nothing
+            Me._CargaHor_InstTr_J = Nothing
+            Me._Observação_InstTr_J = Nothing
+            Me._Anexos_InstTr_J = Nothing
         End Sub
         Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause ,Byval ColumnParameter as Parameter,Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal)As JoinCondition
 

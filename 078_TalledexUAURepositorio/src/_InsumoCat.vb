@@ -761,6 +761,9 @@ Partial Public MustInherit Class _InsumoCat
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodIns_ci_J = Nothing
+			_CodCat_ci_J = Nothing
+			_Quem_ci_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1388,11 +1388,21 @@ Public MustInherit Class _InsumoFechado
             Me._joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' Removes every condition on the shared JoinParameter. Any JoinCondition cached in a
-        ''' JoinClause still refers to the removed object.
+        ''' Removes every condition on the shared JoinParameter and sets the conditions cached
+        ''' in this JoinClause back to Nothing; other JoinClause objects keep theirs.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_if_J = Nothing
+            Me._Obra_if_J = Nothing
+            Me._MesVo_if_J = Nothing
+            Me._Ins_if_J = Nothing
+            Me._MesPl_if_J = Nothing
+            Me._Item_if_J = Nothing
+            Me._Comp_if_J = Nothing
+            Me._Prod_if_J = Nothing
+            Me._Contrato_if_J = Nothing
+            Me._Valor_if_J = Nothing
         End Sub
         ''' <summary>
         ''' Returns the existing condition for the key when there is one, otherwise registers a

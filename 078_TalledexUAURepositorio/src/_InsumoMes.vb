@@ -773,6 +773,19 @@ Public MustInherit Class _InsumoMes
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_insm_J = Nothing
+			_Obra_insm_J = Nothing
+			_CodIns_insm_J = Nothing
+			_Mes_insm_J = Nothing
+			_Tpagto_insm_J = Nothing
+			_Ncompra_insm_J = Nothing
+			_NumPgto_insm_J = Nothing
+			_Compra_insm_J = Nothing
+			_AntCompra_insm_J = Nothing
+			_Util_insm_J = Nothing
+			_Tvenc_insm_J = Nothing
+			_Tcompra_insm_J = Nothing
+			_FezFolha_insm_J = Nothing
 		End Sub
 
 		''' <summary>

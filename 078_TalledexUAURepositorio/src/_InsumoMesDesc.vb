@@ -1683,11 +1683,21 @@ Public MustInherit Class _InsumoMesDesc
 		End Sub
 
 		''' <summary>
-		''' Removes every join condition. The cached condition fields above are not reset by this
-		''' call.
+		''' Removes every join condition. The cached condition fields above are set back to
+		''' Nothing as well.
 		''' </summary>
 		Protected Sub ClearJoinConditions
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_Idesc_J = Nothing
+			Me._Obra_IDesc_J = Nothing
+			Me._InsumoPl_IDesc_J = Nothing
+			Me._InsumoDesc_IDesc_J = Nothing
+			Me._PlMes_IDesc_J = Nothing
+			Me._Porc_IDesc_J = Nothing
+			Me._TVenc_IDesc_J = Nothing
+			Me._Anexos_IDesc_J = Nothing
+			Me._DataCad_IDesc_J = Nothing
+			Me._UsrCad_IDesc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

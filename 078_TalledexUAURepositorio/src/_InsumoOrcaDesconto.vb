@@ -495,6 +495,13 @@ Public MustInherit Class _InsumoOrcaDesconto
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ciod_J = Nothing
+            _NumInsO_ciod_J = Nothing
+            _InsumoDesc_ciod_J = Nothing
+            _Porc_ciod_J = Nothing
+            _TVenc_ciod_J = Nothing
+            _DataCad_ciod_J = Nothing
+            _UsrCad_ciod_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

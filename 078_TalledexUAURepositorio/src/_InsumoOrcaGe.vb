@@ -1227,6 +1227,13 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_insO_J = Nothing
+			Me._Obra_insO_J = Nothing
+			Me._CodOrc_insO_J = Nothing
+			Me._CodIns_insO_J = Nothing
+			Me._CodUn_InsO_J = Nothing
+			Me._NumGe_InsO_J = Nothing
+			Me._TipoControle_InsO_J = Nothing
 		End Sub
 
 		

@@ -2096,11 +2096,33 @@ End Sub
 		End Sub
 
 		''' <summary>
-		''' Empties the join parameter's condition list. The _J fields keep the conditions they
-		''' already hold, and the named properties return those without adding them back.
+		''' Empties the join parameter's condition list. The _J fields are set back to
+		''' Nothing, so the named properties register new conditions on their next read.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_ins_J = Nothing
+			Me._Obra_ins_J = Nothing
+			Me._Cod_ins_J = Nothing
+			Me._Descr_ins_J = Nothing
+			Me._Unid_ins_J = Nothing
+			Me._CatIns_ins_J = Nothing
+			Me._Anexos_ins_J = Nothing
+			Me._IntExt_ins_J = Nothing
+			Me._DataCot_ins_J = Nothing
+			Me._Estoque_ins_J = Nothing
+			Me._G1G2_ins_J = Nothing
+			Me._VincReceita_ins_J = Nothing
+			Me._Tipo_ins_J = Nothing
+			Me._Encargo_ins_J = Nothing
+			Me._PgtoEntPed_ins_J = Nothing
+			Me._EmpTransF_ins_J = Nothing
+			Me._ObraTransF_ins_J = Nothing
+			Me._ProdTransF_ins_J = Nothing
+			Me._ContratoTransF_ins_J = Nothing
+			Me._ItemTransF_ins_J = Nothing
+			Me._PgtoEnc_ins_J = Nothing
+			Me._VincDespesa_ins_J = Nothing
 		End Sub
 
 		''' <summary>

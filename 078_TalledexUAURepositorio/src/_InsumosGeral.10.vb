@@ -56,6 +56,60 @@ Partial Public MustInherit Class _InsumosGeral
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Cod_ins_J = Nothing
+				Me._Descr_ins_J = Nothing
+				Me._Unid_ins_J = Nothing
+				Me._Conf_ins_J = Nothing
+				Me._QuemCad_ins_J = Nothing
+				Me._AtInat_ins_J = Nothing
+				Me._Tvenc_ins_J = Nothing
+				Me._Compra_ins_J = Nothing
+				Me._Antec_ins_J = Nothing
+				Me._Util_ins_J = Nothing
+				Me._Est_ins_J = Nothing
+				Me._TPagto_ins_J = Nothing
+				Me._Categ_ins_J = Nothing
+				Me._G1G2_ins_J = Nothing
+				Me._Cap_ins_J = Nothing
+				Me._Mao_ins_J = Nothing
+				Me._Encargo_ins_J = Nothing
+				Me._Tcompra_ins_J = Nothing
+				Me._NTVenc_ins_J = Nothing
+				Me._Tipo_ins_J = Nothing
+				Me._NCompra_ins_J = Nothing
+				Me._DtVenc_ins_J = Nothing
+				Me._DataCad_ins_J = Nothing
+				Me._DataAlt_ins_J = Nothing
+				Me._UsrAlt_ins_J = Nothing
+				Me._Anexos_ins_J = Nothing
+				Me._CodTipoNet_ins_J = Nothing
+				Me._CodDeprec_ins_J = Nothing
+				Me._CodGrupo_Ins_J = Nothing
+				Me._Patrimonio_Ins_J = Nothing
+				Me._Preco_ins_J = Nothing
+				Me._Dtcot_ins_J = Nothing
+				Me._Moeda_ins_J = Nothing
+				Me._PrecoImProd_ins_J = Nothing
+				Me._PorServ_Ins_J = Nothing
+				Me._CapAplic_Ins_J = Nothing
+				Me._QtdeEstMin_Ins_J = Nothing
+				Me._QtdeEstMax_Ins_J = Nothing
+				Me._CodLocArm_Ins_J = Nothing
+				Me._NCM_Ins_J = Nothing
+				Me._IndUtilizacaoBem_ins_J = Nothing
+				Me._CapEstorno_ins_J = Nothing
+				Me._ControlaPrecoMeta_Ins_J = Nothing
+				Me._CapacTrabEquip_ins_J = Nothing
+				Me._CodMarcPat_Ins_J = Nothing
+				Me._ItemManutPat_Ins_J = Nothing
+				Me._CodSubGrPat_Ins_J = Nothing
+				Me._NumApi_ins_J = Nothing
+				Me._CEST_ins_J = Nothing
+				Me._CapTransacaoFin_ins_J = Nothing
+				Me._CategMovFin_ins_J = Nothing
+				Me._PorcTolEntrega_ins_J = Nothing
+				Me._PorcTotPrecoUnit_ins_J = Nothing
+				Me._PorcTotPrecoUnitReducao_ins_J = Nothing
 			End Sub	
 
 			''' <summary>

@@ -1542,6 +1542,19 @@ Public MustInherit Class _InsumosVinculoHCM
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_ivh_J = Nothing
+			_CodCifHCM_ivh_J = Nothing
+			_CodInsPL_ivh_J = Nothing
+			_DtInicio_ivh_J = Nothing
+			_DtFim_ivh_J = Nothing
+			_Empresa_ivh_J = Nothing
+			_Obra_ivh_J = Nothing
+			_UsrAlteracao_ivh_J = Nothing
+			_DtAlteracao_ivh_J = Nothing
+			_EstCargoHCM_ivh_J = Nothing
+			_CodCargoHCM_ivh_J = Nothing
+			_MesPlanejado_ivh_J = Nothing
+			_ReplanejarAutomatico_ivh_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

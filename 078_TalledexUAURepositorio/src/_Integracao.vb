@@ -1222,6 +1222,14 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._Num_int_J = Nothing
+			Me._Nome_int_J = Nothing
+			Me._Descr_int_J = Nothing
+			Me._UsrCad_int_J = Nothing
+			Me._DataCad_int_J = Nothing
+			Me._UsrAlt_int_J = Nothing
+			Me._DataAlt_int_J = Nothing
+			Me._Ativo_int_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _Integracao.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -477,6 +477,11 @@ Public MustInherit Class _IntegracaoConfig
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Num_intc_J = Nothing
+		Me._NumInt_intc_J = Nothing
+		Me._Configuracao_intc_J = Nothing
+		Me._Valor_intc_J = Nothing
+		Me._Ativo_intc_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

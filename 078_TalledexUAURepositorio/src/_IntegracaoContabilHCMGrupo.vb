@@ -530,6 +530,12 @@ Public MustInherit Class _IntegracaoContabilHCMGrupo
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_ichg_J = Nothing
+			_NumIch_ichg_J = Nothing
+			_Campo_ichg_J = Nothing
+			_DescrCampo_ichg_J = Nothing
+			_UsrAlteracao_ichg_J = Nothing
+			_DtAlteracao_ichg_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause, _

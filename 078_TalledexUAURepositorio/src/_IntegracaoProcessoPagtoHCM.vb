@@ -2096,6 +2096,24 @@ Public MustInherit Class _IntegracaoProcessoPagtoHCM
 
             Protected Sub ClearJoinConditions()
                 Me._joinparameter.JoinConditions.Clear()
+                Me._Num_iph_J = Nothing
+                Me._CodCifHCM_iph_J = Nothing
+                Me._CodForn_iph_J = Nothing
+                Me._GerarDocFiscal_iph_J = Nothing
+                Me._EspecieDoc_iph_J = Nothing
+                Me._DtDocFiscal_iph_J = Nothing
+                Me._UsrAlteracao_iph_J = Nothing
+                Me._DtAlteracao_iph_J = Nothing
+                Me._TipoFornecedor_iph_J = Nothing
+                Me._AgruparProcesso_iph_J = Nothing
+                Me._CodFornProcAgrupado_iph_J = Nothing
+                Me._AgruparComOutrosCIF_iph_J = Nothing
+                Me._Encargo_iph_J = Nothing
+                Me._ProcServico_iph_J = Nothing
+                Me._CodComp_iph_J = Nothing
+                Me._TipoImposto_iph_J = Nothing
+                Me._NumCimp_iph_J = Nothing
+                Me._CodIns_iph_J = Nothing
             End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1309,6 +1309,13 @@ End Sub
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_iwh_J = Nothing
+            _UrlWebService_iwh_J = Nothing
+            _UsuarioHCM_iwh_J = Nothing
+            _SenhaHCM_iwh_J = Nothing
+            _UsrAlteracao_iwh_J = Nothing
+            _DtAlteracao_iwh_J = Nothing
+            _IDIntegracao_iwh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

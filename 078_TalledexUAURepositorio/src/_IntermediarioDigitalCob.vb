@@ -837,6 +837,18 @@ Public MustInherit Class _IntermediarioDigitalCob
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_idc_J = Nothing
+			_Empresa_pcb_J = Nothing
+			_Num_pcb_J = Nothing
+			_NumIntermediario_idc_J = Nothing
+			_Status_idc_J = Nothing
+			_UrlWebHook_idc_J = Nothing
+			_LogoImpressaoBoleto_idc_J = Nothing
+			_CapTarifa_idc_J = Nothing
+			_CodCategFinan_idc_J = Nothing
+			_QtdeDiasBaixaBoleto_idc_J = Nothing
+			_QtdeDiasBaixaBoletoAvulso_idc_J = Nothing
+			_LayoutImpressao_idc_J = Nothing
 		End Sub
 
 		''' <summary>

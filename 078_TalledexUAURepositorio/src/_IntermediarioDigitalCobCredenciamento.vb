@@ -952,6 +952,10 @@ Public MustInherit Class _IntermediarioDigitalCobCredenciamento
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_idcc_J = Nothing
+			_Id_idc_J = Nothing
+			_Chave_idcc_J = Nothing
+			_Valor_idcc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

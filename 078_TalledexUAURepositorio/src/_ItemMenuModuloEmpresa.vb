@@ -780,6 +780,9 @@ Public Class JoinClause
 	
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_NumMod_ItemMnuModEmp_J = Nothing
+		_NomeMenuPai_ItemMnuModEmp_J = Nothing
+		_NomeMenu_ItemMnuModEmp_J = Nothing
 	End Sub
 	
 	''' <summary>

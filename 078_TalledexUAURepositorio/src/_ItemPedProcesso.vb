@@ -1193,6 +1193,12 @@ Public MustInherit Class _ItemPedProcesso
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_ItemProc_J = Nothing
+			Me._Obra_ItemProc_J = Nothing
+			Me._Insumo_ItemProc_J = Nothing
+			Me._NumPedido_ItemProc_J = Nothing
+			Me._ItemPed_ItemProc_J = Nothing
+			Me._NumProc_ItemProc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _ItemPedProcesso.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1463,6 +1463,20 @@ End Function
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_pedsi_J = Nothing
+			Me._Obra_pedsi_J = Nothing
+			Me._Insumo_pedsi_J = Nothing
+			Me._Contrato_pedsi_J = Nothing
+			Me._Produto_pedsi_J = Nothing
+			Me._Servico_pedsi_J = Nothing
+			Me._Item_pedsi_J = Nothing
+			Me._PlMes_pedsi_J = Nothing
+			Me._InsVinc_pedsi_J = Nothing
+			Me._NumPedido_pedsi_J = Nothing
+			Me._ItemPed_pedsi_J = Nothing
+			Me._Qtde_pedsi_J = Nothing
+			Me._Num_PedSi_J = Nothing
+			Me._ItemContrato_PedSi_J = Nothing
 		End Sub
 		
 		Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter ,Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1199,10 +1199,22 @@ Public MustInherit Class _ItemPedSiTemp
 
         ''' <summary>
         ''' Empties the conditions on the shared JoinParameter. Properties already read through
-        ''' this wrapper keep their cached objects.
+        ''' this wrapper have their cached fields set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Tmp_J = Nothing
+            _Obra_Tmp_J = Nothing
+            _Item_Tmp_J = Nothing
+            _Mes_Tmp_J = Nothing
+            _Comp_Tmp_J = Nothing
+            _Prod_Tmp_J = Nothing
+            _Contrato_Tmp_J = Nothing
+            _InsumoPl_Tmp_J = Nothing
+            _Insumo_Tmp_J = Nothing
+            _NumPedido_Tmp_J = Nothing
+            _ItemPed_Tmp_J = Nothing
+            _Qtde_Tmp_J = Nothing
         End Sub
         ''' <summary>
         ''' Keys the condition by the bare column name when FromJoinClause is Nothing. Otherwise

@@ -1779,10 +1779,27 @@ Public MustInherit Class _ItemProcSI
 
         ''' <summary>
         ''' Clears the conditions of the shared JoinParameter, so every wrapper for this alias loses
-        ''' them. The _J fields cached in this wrapper are not cleared by this call.
+        ''' them. The _J fields cached in this wrapper are also set back to Nothing by this call.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_itsi_J = Nothing
+            _Obra_itsi_J = Nothing
+            _NumProc_itsi_J = Nothing
+            _InsumoProc_itsi_J = Nothing
+            _Item_itsi_J = Nothing
+            _Prod_itsi_J = Nothing
+            _Contrato_itsi_J = Nothing
+            _Comp_itsi_J = Nothing
+            _InsumoPL_itsi_J = Nothing
+            _PLMes_itsi_J = Nothing
+            _Qtde_itsi_J = Nothing
+            _Preco_itsi_J = Nothing
+            _Porc_itsi_J = Nothing
+            _ValDesconto_itsi_J = Nothing
+            _ValAcrescimo_itsi_J = Nothing
+            _ValParcelaExcluida_itsi_J = Nothing
+            _PorcItem_itsi_J = Nothing
         End Sub
         ''' <summary>
         ''' When FromJoinClause is Nothing, the column belongs to this table and the key is the bare

@@ -1947,6 +1947,25 @@ Public MustInherit Class _ItemProcSIEstornoCusto
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_itest_J = Nothing
+			_Obra_itest_J = Nothing
+			_Item_itest_J = Nothing
+			_Mes_itest_J = Nothing
+			_Comp_itest_J = Nothing
+			_Prod_itest_J = Nothing
+			_Contrato_itest_J = Nothing
+			_Ins_itest_J = Nothing
+			_MesOrigem_itest_J = Nothing
+			_TipoAcresDesc_itest_J = Nothing
+			_NumeroAcrescDesc_itest_J = Nothing
+			_NumParcAcrescDesc_itest_J = Nothing
+			_NumContAcrescDesc_itest_J = Nothing
+			_NumContParc_itest_J = Nothing
+			_NumParc_itest_J = Nothing
+			_ValDesconto_itest_J = Nothing
+			_ValAcrescimo_itest_J = Nothing
+			_ValParcelaExcluida_itest_J = Nothing
+			_Num_itest_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition

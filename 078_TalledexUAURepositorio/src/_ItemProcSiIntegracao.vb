@@ -794,6 +794,18 @@ Public MustInherit Class _ItemProcSiIntegracao : Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_itsi_J = Nothing
+            Me._NumProc_itsi_J = Nothing
+            Me._Obra_itsi_J = Nothing
+            Me._InsumoProc_itsi_J = Nothing
+            Me._Item_itsi_J = Nothing
+            Me._Prod_itsi_J = Nothing
+            Me._Contrato_itsi_J = Nothing
+            Me._Serv_itsi_J = Nothing
+            Me._InsumoPL_itsi_J = Nothing
+            Me._PLMes_itsi_J = Nothing
+            Me._Qtde_itsi_J = Nothing
+            Me._Preco_itsi_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1672,6 +1672,16 @@ Public MustInherit Class _ItensContEstPl
             ''' </summary>
             Protected Sub ClearJoinConditions()
                 _joinparameter.JoinConditions.Clear()
+                _Empresa_icep_J = Nothing
+                _Obra_icep_J = Nothing
+                _Item_icep_J = Nothing
+                _Serv_icep_J = Nothing
+                _Prod_icep_J = Nothing
+                _Contrato_icep_J = Nothing
+                _SequenciaPl_icep_J = Nothing
+                _ContratoServ_icep_J = Nothing
+                _ItemContServ_icep_J = Nothing
+                _SequenciaContServ_icep_J = Nothing
             End Sub
 
     Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

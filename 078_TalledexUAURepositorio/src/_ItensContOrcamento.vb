@@ -1314,6 +1314,13 @@ Public MustInherit Class _ItensContOrcamento
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_icorc_J = Nothing
+			Me._Obra_icorc_J = Nothing
+			Me._NumOrca_icorc_J = Nothing
+			Me._Item_icorc_J = Nothing
+			Me._Serv_icorc_J = Nothing
+			Me._ItemCont_icorc_J = Nothing
+			Me._Contrato_icorc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1323,6 +1323,14 @@ Public MustInherit Class _ItensContPl
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_icp_J = Nothing
+            Me._Obra_icp_J = Nothing
+            Me._Item_icp_J = Nothing
+            Me._Serv_icp_J = Nothing
+            Me._Prod_icp_J = Nothing
+            Me._Contrato_icp_J = Nothing
+            Me._ContratoServ_icp_J = Nothing
+            Me._ItemContServ_icp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

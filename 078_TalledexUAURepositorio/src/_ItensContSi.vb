@@ -1657,6 +1657,17 @@ Public MustInherit Class _ItensContSi
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_ItSi_J = Nothing
+            Me._Contrato_ItSi_J = Nothing
+            Me._Item_ItSi_J = Nothing
+            Me._Obra_ItSi_J = Nothing
+            Me._Ins_ItSi_J = Nothing
+            Me._Serv_ItSi_J = Nothing
+            Me._ItemPl_ItSi_J = Nothing
+            Me._Produto_ItSi_J = Nothing
+            Me._ContratoPl_ItSi_J = Nothing
+            Me._Porc_ItSi_J = Nothing
+            Me._Total_ItSi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

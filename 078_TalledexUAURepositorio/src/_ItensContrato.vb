@@ -1541,11 +1541,25 @@ Inherits SqlClientEntity
 		End Sub
 	
 		''' <summary>
-		''' Only the JoinParameter's conditions are cleared. The _J fields of this JoinClause keep
-		''' the references they already hold.
+		''' Clears the JoinParameter's conditions and sets the _J fields of this JoinClause back
+		''' to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_itens_J = Nothing
+			Me._Contrato_itens_J = Nothing
+			Me._Item_itens_J = Nothing
+			Me._Serv_itens_J = Nothing
+			Me._Descr_itens_J = Nothing
+			Me._Unid_itens_J = Nothing
+			Me._Qtde_itens_J = Nothing
+			Me._Preco_itens_J = Nothing
+			Me._Origem_itens_J = Nothing
+			Me._Reaj_itens_J = Nothing
+			Me._Cap_itens_J = Nothing
+			Me._Categ_itens_J = Nothing
+			Me._TipoServMat_Itens_J = Nothing
+			Me._SaldoMedicao_Itens_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1002,6 +1002,14 @@ Public MustInherit Class _ItensContratoCotIns
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ItContCot_J = Nothing
+			_Cotacao_ItContCot_J = Nothing
+			_NumSimu_ItContCot_J = Nothing
+			_CodIns_ItContCot_J = Nothing
+			_CodForn_ItContCot_J = Nothing
+			_Condicao_ItContCot_J = Nothing
+			_Contrato_ItContCot_J = Nothing
+			_Item_ItContCot_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -2161,11 +2161,26 @@ Public MustInherit Class _ItensContratoHist
 		End Sub
 
 		''' <summary>
-		''' Only the JoinParameter's conditions dictionary is cleared. The cached fields of this
-		''' clause still hold their old conditions.
+		''' The JoinParameter's conditions dictionary is cleared, and the cached fields of this
+		''' clause are set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_itensHist_J = Nothing
+			_Contrato_itensHist_J = Nothing
+			_NumHist_itenshist_J = Nothing
+			_Item_itensHist_J = Nothing
+			_Serv_itensHist_J = Nothing
+			_Descr_itensHist_J = Nothing
+			_Unid_itensHist_J = Nothing
+			_Qtde_itensHist_J = Nothing
+			_Preco_itensHist_J = Nothing
+			_Origem_itensHist_J = Nothing
+			_Reaj_itensHist_J = Nothing
+			_Cap_itensHist_J = Nothing
+			_Categ_itensHist_J = Nothing
+			_TipoServMat_ItensHist_J = Nothing
+			_SaldoMedicao_ItensHist_J = Nothing
 		End Sub
 
 		''' <summary>

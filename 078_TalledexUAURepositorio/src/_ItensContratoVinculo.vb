@@ -1069,6 +1069,13 @@ Public MustInherit Class _ItensContratoVinculo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_icv_J = Nothing
+            Me._Empresa_icv_J = Nothing
+            Me._Contrato_icv_J = Nothing
+            Me._ItemMat_icv_J = Nothing
+            Me._ItemServ_icv_J = Nothing
+            Me._UsrCad_icv_J = Nothing
+            Me._DataCad_icv_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1750,6 +1750,20 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_icfo_J = Nothing
+			Me._NumIabc_icfo_J = Nothing
+			Me._NumCfo_icfo_J = Nothing
+			Me._CodIns_icfo_J = Nothing
+			Me._DataCadastro_icfo_J = Nothing
+			Me._Quem_icfo_J = Nothing
+			Me._QuantidadeEmPedido_icfo_J = Nothing
+			Me._QuantidadeComprasRealizadas_icfo_J = Nothing
+			Me._DataAlteracaoVinculo_icfo_J = Nothing
+			Me._QuemAlterou_icfo_J = Nothing
+			Me._NumJusPadrao_icfo_J = Nothing
+			Me._QuantidadeEmContrato_icfo_J = Nothing
+			Me._TipoControle_icfo_J = Nothing
+			Me._Anexos_icfo_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1393,11 +1393,24 @@ Public MustInherit Class _ItensCotComparativos_temp
             Me._joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' This clears the conditions held in the JoinParameter only. The _J fields keep their
-        ''' references to the removed conditions.
+        ''' This clears the conditions held in the JoinParameter and sets the _J fields back to
+        ''' Nothing.
         ''' </summary>
         Protected Overloads Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_CompTemp_J = Nothing
+            Me._Empresa_CompTemp_J = Nothing
+            Me._Obra_CompTemp_J = Nothing
+            Me._NumPed_CompTemp_J = Nothing
+            Me._InsServ_CompTemp_J = Nothing
+            Me._CodFornMin_CompTemp_J = Nothing
+            Me._PrecoMin_CompTemp_J = Nothing
+            Me._CodFornMeta_CompTemp_J = Nothing
+            Me._PrecoMeta_CompTemp_J = Nothing
+            Me._CodFornFat_CompTemp_J = Nothing
+            Me._PrecoFat_CompTemp_J = Nothing
+            Me._PrecoMinGeral_CompTemp_J = Nothing
+            Me._CodFornMinGeral_CompTemp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Igual) As DAL.JoinCondition

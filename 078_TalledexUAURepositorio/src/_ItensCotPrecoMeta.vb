@@ -923,6 +923,9 @@ Public MustInherit Class _ItensCotPrecoMeta
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_ItCotMeta_J = Nothing
+			Me._NumCot_ItCotMeta_J = Nothing
+			Me._NumPrecoMeta_ItCotMeta_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal  Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

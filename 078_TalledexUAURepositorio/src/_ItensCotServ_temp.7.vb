@@ -581,6 +581,45 @@ Partial Public MustInherit Class _ItensCotServ_temp
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ServTemp_J = Nothing
+			_Obra_ServTemp_J = Nothing
+			_NumPedido_ServTemp_J = Nothing
+			_Serv_ServTemp_J = Nothing
+			_Cotacao_ServTemp_J = Nothing
+			_Unid_ServTemp_J = Nothing
+			_Qtde_ServTemp_J = Nothing
+			_QtdeCot_ServTemp_J = Nothing
+			_Estagio_ServTemp_J = Nothing
+			_Confirmado_ServTemp_J = Nothing
+			_QuemConf_ServTemp_J = Nothing
+			_PrecoOrc_ServTemp_J = Nothing
+			_DataConf_ServTemp_J = Nothing
+			_Obs_ServTemp_J = Nothing
+			_Cotada_ServTemp_J = Nothing
+			_Data_ServTemp_J = Nothing
+			_QuemAlt_ServTemp_J = Nothing
+			_DataAlt_ServTemp_J = Nothing
+			_Origem_ServTemp_J = Nothing
+			_NumOrca_ServTemp_J = Nothing
+			_ItemOrca_ServTemp_J = Nothing
+			_ItemPl_ServTemp_J = Nothing
+			_MesPl_ServTemp_J = Nothing
+			_ProdPl_ServTemp_J = Nothing
+			_ContratoPl_ServTemp_J = Nothing
+			_ItemPed_ServTemp_J = Nothing
+			_UsrDel_Servtemp_J = Nothing
+			_DataDel_Servtemp_J = Nothing
+			_Excluido_Servtemp_J = Nothing
+			_Cap_ServTemp_J = Nothing
+			_Anexos_ServTemp_J = Nothing
+			_Anexo_ServTemp_J = Nothing
+			_Contrato_ServTemp_J = Nothing
+			_NumAditivo_ServTemp_J = Nothing
+			_DtInicio_ServTemp_J = Nothing
+			_DtInicioOrig_ServTemp_J = Nothing
+			_CategMovFin_ServTemp_J = Nothing
+			_Especificacao_ServTemp_J = Nothing
+			_TipoFrete_ServTemp_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -13,15 +13,15 @@ Partial Public MustInherit Class _ItensCotServ_temp
 		''' <summary>
 		''' Each property in JoinClause reads TearOff only while its _J field is Nothing and
 		''' then keeps the result. Every later read returns that same JoinCondition, so settings
-		''' applied to it stay in place for the life of this JoinClause.
+		''' applied to it stay in place until ClearJoinConditions resets the field.
 		''' </summary>
 		Public ReadOnly Property PrecoOrc_ServTemp() As JoinCondition
 			Get
 				' Only a Nothing field leads to the TearOff call. If TearOff itself yields
 				' Nothing, the field stays Nothing and the next read asks TearOff again.
 				If _PrecoOrc_ServTemp_J Is Nothing Then
-					' Nothing in this class clears the _J fields. A condition built later
-					' behind TearOff is not seen here once a value has been cached.
+					' Only ClearJoinConditions clears the _J fields. A condition built
+					' later behind TearOff is not seen here once a value has been cached.
 					_PrecoOrc_ServTemp_J = TearOff.PrecoOrc_ServTemp
 				End If
 				' There is no way through this property to get a fresh condition for the

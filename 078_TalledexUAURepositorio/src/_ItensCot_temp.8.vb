@@ -655,12 +655,59 @@ Partial Public MustInherit Class _ItensCot_temp
         End Sub
 
         ''' <summary>
-        ''' Only the join parameter's condition collection is emptied. The conditions cached in the
-        ''' _..._J fields stay set, so the column properties below keep returning the objects they
-        ''' cached before the clear.
+        ''' Empties the join parameter's condition collection and sets the _..._J fields back to
+        ''' Nothing, so the column properties below register new conditions on their next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_temp_J = Nothing
+            _Obra_temp_J = Nothing
+            _Cotacao_temp_J = Nothing
+            _Insumo_temp_J = Nothing
+            _Categ_temp_J = Nothing
+            _Cotada_temp_J = Nothing
+            _Capins_temp_J = Nothing
+            _Qtde_temp_J = Nothing
+            _QtdeCot_temp_J = Nothing
+            _Estagio_temp_J = Nothing
+            _Confirmado_temp_J = Nothing
+            _QuemConf_temp_J = Nothing
+            _Preco_temp_J = Nothing
+            _DataConf_temp_J = Nothing
+            _OBS_temp_J = Nothing
+            _Data_temp_J = Nothing
+            _DtEntrega_temp_J = Nothing
+            _Estoque_temp_J = Nothing
+            _Unid_temp_J = Nothing
+            _ObraFisc_temp_J = Nothing
+            _NumPedido_temp_J = Nothing
+            _PrecoOrc_temp_J = Nothing
+            _QuemAlt_temp_J = Nothing
+            _DataAlt_temp_J = Nothing
+            _ItemPed_Temp_J = Nothing
+            _DtEntregaOrig_temp_J = Nothing
+            _EstoqueOrig_temp_J = Nothing
+            _NumContServico_temp_J = Nothing
+            _UsrDel_temp_J = Nothing
+            _DataDel_temp_J = Nothing
+            _Excluido_temp_J = Nothing
+            _CodDeprec_Temp_J = Nothing
+            _Anexos_temp_J = Nothing
+            _Anexo_temp_J = Nothing
+            _NumAditivo_Temp_J = Nothing
+            _Marca_Temp_J = Nothing
+            _Especificacao_temp_J = Nothing
+            _PercExtrapolado_temp_J = Nothing
+            _ValorExtrapolado_temp_J = Nothing
+            _JustificativaExt_temp_J = Nothing
+            _CategMovFin_temp_J = Nothing
+            _PorcIPI_temp_J = Nothing
+            _ValorIPI_temp_J = Nothing
+            _PorcICMS_temp_J = Nothing
+            _ValorICMS_temp_J = Nothing
+            _PorcDifICMS_temp_J = Nothing
+            _ValorDifICMS_temp_J = Nothing
+            _TipoFrete_temp_J = Nothing
         End Sub
 
         ''' <summary>
@@ -780,7 +827,7 @@ Partial Public MustInherit Class _ItensCot_temp
         Private _Empresa_temp_J    As JoinCondition = Nothing
         ''' <summary>
         ''' Each field holds the condition a column property created on its first read.
-        ''' ClearJoinConditions does not reset these fields.
+        ''' ClearJoinConditions sets these fields back to Nothing.
         ''' </summary>
         Private _Obra_temp_J    As JoinCondition = Nothing
         Private _Cotacao_temp_J    As JoinCondition = Nothing

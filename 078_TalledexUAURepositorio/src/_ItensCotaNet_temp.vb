@@ -1496,6 +1496,16 @@ Public MustInherit Class _ItensCotaNet_temp
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Empresa_cotn_J = Nothing
+            _Obra_cotn_J = Nothing
+            _NumCot_cotn_J = Nothing
+            _CodIns_cotn_J = Nothing
+            _DtGer_cotn_J = Nothing
+            _Item_cotn_J = Nothing
+            _Pedido_cotn_J = Nothing
+            _Estoque_cotn_J = Nothing
+            _Obs_cotn_J = Nothing
+            _ItemPed_cotn_J = Nothing
 
         End Sub
 

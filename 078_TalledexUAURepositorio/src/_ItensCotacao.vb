@@ -2425,6 +2425,26 @@ Public MustInherit Class _ItensCotacao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_item_J = Nothing
+			Me._NumCot_item_J = Nothing
+			Me._CodIns_item_J = Nothing
+			Me._CondPag_item_J = Nothing
+			Me._CodForn_item_J = Nothing
+			Me._Preco_item_J = Nothing
+			Me._Status_item_J = Nothing
+			Me._QtdeSolicit_item_J = Nothing
+			Me._QtdeCot_item_J = Nothing
+			Me._Unid_item_J = Nothing
+			Me._Marca_item_J = Nothing
+			Me._Ipi_item_J = Nothing
+			Me._NForn_item_J = Nothing
+			Me._QtdeEnt_cfc_J = Nothing
+			Me._IntervEnt_cfc_J = Nothing
+			Me._CodMarca_Item_J = Nothing
+			Me._PorcIpi_Item_J = Nothing
+			Me._PorcIcms_Item_J = Nothing
+			Me._ValorIcms_Item_J = Nothing
+			Me._ItemCot_Item_J = Nothing
 		End Sub
 
 		''' <summary>

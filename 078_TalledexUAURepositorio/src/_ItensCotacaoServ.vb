@@ -1192,6 +1192,18 @@ End Property
 
 		Protected Overloads Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ItemServ_J = Nothing
+			_NumCot_ItemServ_J = Nothing
+			_Serv_ItemServ_J = Nothing
+			_CodForn_ItemServ_J = Nothing
+			_Preco_ItemServ_J = Nothing
+			_Status_ItemServ_J = Nothing
+			_QtdeCot_ItemServ_J = Nothing
+			_QtdeSolicit_ItemServ_J = Nothing
+			_Unid_ItemServ_J = Nothing
+			_NForn_ItemServ_J = Nothing
+			_CondPag_ItemServ_J = Nothing
+			_ItemCot_ItemServ_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause as JoinClause, 

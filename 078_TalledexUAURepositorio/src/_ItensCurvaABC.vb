@@ -1850,10 +1850,24 @@ Public MustInherit Class _ItensCurvaABC
 
         ''' <summary>
         ''' Empties the conditions stored in the JoinParameter. The condition fields cached by this
-        ''' wrapper are left as they are.
+        ''' wrapper are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_iabc_J = Nothing
+            _NumAbc_iabc_J = Nothing
+            _CodUn_iabc_J = Nothing
+            _CodigoInsumo_iabc_J = Nothing
+            _Quantidade_iabc_J = Nothing
+            _Preco_iabc_J = Nothing
+            _QuantidadeVinculada_iabc_J = Nothing
+            _PercentualSimples_iabc_J = Nothing
+            _PercentualAcumulado_iabc_J = Nothing
+            _QuantidadeImprod_iabc_J = Nothing
+            _PrecoImprod_iabc_J = Nothing
+            _Total_iabc_J = Nothing
+            _QuantValor_iabc_J = Nothing
+            _TipoControle_iabc_J = Nothing
         End Sub
 
         ''' <summary>

@@ -398,6 +398,10 @@ Public MustInherit Class _ItensDeEstrutura
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Codigo_cger_J = Nothing
+			Me._Desc_cger_J = Nothing
+			Me._Anexos_Cger_J = Nothing
+			Me._AtInat_cger_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -1523,6 +1523,16 @@ Public MustInherit Class _ItensDevolucaoMaterial
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumDev_idm_J = Nothing
+			_Item_idm_J = Nothing
+			_Empresa_idm_J = Nothing
+			_Obra_idm_J = Nothing
+			_CodInsProc_idm_J = Nothing
+			_QtdeDev_idm_J = Nothing
+			_Preco_idm_J = Nothing
+			_Total_idm_J = Nothing
+			_NumProc_idm_J = Nothing
+			_ValDiferenca_idm_J = Nothing
 		End Sub
 		
 		

@@ -1559,6 +1559,15 @@ Public MustInherit Class _ItensEntrega
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ItensEnt_J = Nothing
+			_NumCot_ItensEnt_J = Nothing
+			_CondPag_ItensEnt_J = Nothing
+			_CodIns_ItensEnt_J = Nothing
+			_CodForn_ItensEnt_J = Nothing
+			_NumEnt_ItensEnt_J = Nothing
+			_Qtde_ItensEnt_J = Nothing
+			_Num_ItensEnt_J = Nothing
+			_CodServ_ItensEnt_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause,

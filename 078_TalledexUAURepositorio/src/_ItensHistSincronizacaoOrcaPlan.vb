@@ -1441,6 +1441,26 @@ Public MustInherit Class _ItensHistSincronizacaoOrcaPlan
 		
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Num_ihsop_J = Nothing
+				_NumHist_ihsop_J = Nothing
+				_ItemOrca_ihsop_J = Nothing
+				_ServOrca_ihsop_J = Nothing
+				_UnidServOrca_ihsop_J = Nothing
+				_QtdServOrca_ihsop_J = Nothing
+				_InsOrca_ihsop_J = Nothing
+				_UnidInsOrca_ihsop_J = Nothing
+				_QtdInsOrca_ihsop_J = Nothing
+				_PrecoInsOrca_ihsop_J = Nothing
+				_ProdEqOrca_ihsop_J = Nothing
+				_DiniOrca_ihsop_J = Nothing
+				_DfimOrca_ihsop_J = Nothing
+				_ProdutoPL_ihsop_J = Nothing
+				_ContratoPL_ihsop_J = Nothing
+				_ItemPL_ihsop_J = Nothing
+				_ServPL_ihsop_J = Nothing
+				_UnidServPL_ihsop_J = Nothing
+				_InsPL_ihsop_J = Nothing
+				_UnidInsPL_ihsop_J = Nothing
 			End Sub
 		
 			''' <summary>

@@ -2421,6 +2421,25 @@ Public MustInherit Class _ItensListaPrecoReferForn
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumLista_ilprf_J = Nothing
+            Me._CodIns_ilprf_J = Nothing
+            Me._CodForn_ilprf_J = Nothing
+            Me._Preco_ilprf_J = Nothing
+            Me._DataCot_ilprf_J = Nothing
+            Me._Data_ilprf_J = Nothing
+            Me._UsrAlt_ilprf_J = Nothing
+            Me._QtdeMinima_ilprf_J = Nothing
+            Me._Multiplo_ilprf_J = Nothing
+            Me._DiasEntrega_ilprf_J = Nothing
+            Me._TipoFrete_ilprf_J = Nothing
+            Me._Observacao_ilprf_J = Nothing
+            Me._PorcIPI_ilprf_J = Nothing
+            Me._ValorIPI_ilprf_J = Nothing
+            Me._PorcICMS_ilprf_J = Nothing
+            Me._ValorICMS_ilprf_J = Nothing
+            Me._PorcDifICMS_ilprf_J = Nothing
+            Me._ValorDifICMS_ilprf_J = Nothing
+            Me._Num_ilprf_J = Nothing
         End Sub
         
         ''' <summary>

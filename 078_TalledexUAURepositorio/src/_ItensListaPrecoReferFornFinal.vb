@@ -1819,6 +1819,17 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ilprff_J = Nothing
+			Me._NumIlprf_ilprff_J = Nothing
+			Me._PorcIPI_ilprff_J = Nothing
+			Me._ValorIPI_ilprff_J = Nothing
+			Me._PorcICMS_ilprff_J = Nothing
+			Me._ValorICMS_ilprff_J = Nothing
+			Me._PorcDifICMS_ilprff_J = Nothing
+			Me._ValorDifICMS_ilprff_J = Nothing
+			Me._PrecoFinal_ilprff_J = Nothing
+			Me._Data_ilprff_J = Nothing
+			Me._UsrAlt_ilprff_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1877,6 +1877,24 @@ Public MustInherit Class _ItensListaPrecoReferencia
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumLista_ilpr_J = Nothing
+			_CodIns_ilpr_J = Nothing
+			_Preco_ilpr_J = Nothing
+			_PrecoManual_ilpr_J = Nothing
+			_Unidade_ilpr_J = Nothing
+			_FornecOrigem_ilpr_J = Nothing
+			_OrigemPreco_ilpr_J = Nothing
+			_DataCot_ilpr_J = Nothing
+			_UsrAlt_ilpr_J = Nothing
+			_DataManual_ilpr_J = Nothing
+			_Qtde_ilpr_J = Nothing
+			_Observacao_ilpr_J = Nothing
+			_PorcIPI_ilprf_J = Nothing
+			_ValorIPI_ilprf_J = Nothing
+			_PorcICMS_ilprf_J = Nothing
+			_ValorICMS_ilprf_J = Nothing
+			_PorcDifICMS_ilprf_J = Nothing
+			_ValorDifICMS_ilprf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand= WhereParameter.Operand.Equal ) As JoinCondition

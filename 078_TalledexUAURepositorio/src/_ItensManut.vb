@@ -956,6 +956,29 @@ Public MustInherit Class _ItensManut
 
     Protected Sub ClearJoinConditions()
       Me._joinparameter.JoinConditions.Clear()
+      Me._Num_ItensMnt_J = Nothing
+      Me._NumMnt_ItensMnt_J = Nothing
+      Me._NumPat_ItensMnt_J = Nothing
+      Me._CodIns_ItensMnt_J = Nothing
+      Me._Qtde_ItensMnt_J = Nothing
+      Me._PrecoUnit_ItensMnt_J = Nothing
+      Me._UsrAlt_ItensMnt_J = Nothing
+      Me._DataAlt_ItensMnt_J = Nothing
+      Me._Tipo_ItensMnt_J = Nothing
+      Me._Obs_ItensMnt_J = Nothing
+      Me._Anexos_ItensMnt_J = Nothing
+      Me._PorcServ_ItensMnt_J = Nothing
+      Me._NumProcPag_ItensMnt_J = Nothing
+      Me._Empresa_ItensMnt_J = Nothing
+      Me._Obra_ItensMnt_J = Nothing
+      Me._Insumo_ItensMnt_J = Nothing
+      Me._NumPedido_ItensMnt_J = Nothing
+      Me._ItemPed_ItensMnt_J = Nothing
+      Me._Cotar_ItensMnt_J = Nothing
+      Me._CodUn_ItensMnt_J = Nothing
+      Me._CodRevGer_ItensMnt_J = Nothing
+      Me._NumPatRevProg_ItensMnt_J = Nothing
+      Me._NumRevProg_ItensMnt_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.equal) As JoinCondition

@@ -2040,6 +2040,20 @@ Public MustInherit Class _ItensMedicao
 			Protected Sub ClearJoinConditions()
 
 				_joinparameter.JoinConditions.Clear()
+				_Empresa_Item_J = Nothing
+				_Contrato_Item_J = Nothing
+				_CodMed_Item_J = Nothing
+				_Ins_Item_J = Nothing
+				_Qtde_Item_J = Nothing
+				_PrecoUnit_Item_J = Nothing
+				_Unid_Item_J = Nothing
+				_Reaj_item_J = Nothing
+				_Desc_Item_J = Nothing
+				_ValDiferenca_Item_J = Nothing
+				_Total_Item_J = Nothing
+				_ItensCont_Item_J = Nothing
+				_ValDeducaoBaseISS_Item_J = Nothing
+				_ValDeducaoBaseINSS_Item_J = Nothing
 
 			End Sub
 

@@ -575,6 +575,39 @@ Partial Public Class JoinClause
 	    ''' </summary>
 	    Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _EmpresaNf_inf_J = Nothing
+            _Num_inf_J = Nothing
+            _Unid_inf_J = Nothing
+            _Qtde_inf_J = Nothing
+            _Desc_inf_J = Nothing
+            _NumNf_inf_J = Nothing
+            _NumServ_inf_J = Nothing
+            _DescrServ_inf_J = Nothing
+            _ValTotServ_inf_J = Nothing
+            _CalcImposto_inf_J = Nothing
+            _CFOP_inf_J = Nothing
+            _ValUnit_inf_J = Nothing
+            _Tipo_inf_J = Nothing
+            _NumSTPis_inf_J = Nothing
+            _NumSTCofins_inf_J = Nothing
+            _ValBasePisDebito_inf_J = Nothing
+            _PorcPisDebito_inf_J = Nothing
+            _ValPisDebito_inf_J = Nothing
+            _ValBaseCofinsDebito_inf_J = Nothing
+            _PorcCofinsDebito_inf_J = Nothing
+            _ValCofinsDebito_inf_J = Nothing
+            _STPis_inf_J = Nothing
+            _STCofins_inf_J = Nothing
+            _ValDesconto_inf_J = Nothing
+            _ValBaseCalculoISS_inf_J = Nothing
+            _PorcISS_inf_J = Nothing
+            _ValISS_inf_J = Nothing
+            _PorcISSRetido_inf_J = Nothing
+            _ValISSRetido_inf_J = Nothing
+            _NumApi_inf_J = Nothing
+            _NumMscPlc_inf_J = Nothing
+            _AnoPlc_inf_J = Nothing
+            _ContaPlc_inf_J = Nothing
         End Sub
 
 		''' <summary>

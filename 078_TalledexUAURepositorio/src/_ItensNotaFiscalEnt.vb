@@ -1378,6 +1378,33 @@ Public MustInherit Class _ItensNotaFiscalEnt
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpresaNfe_infe_J = Nothing
+			Me._Item_Infe_J = Nothing
+			Me._Valor_Infe_J = Nothing
+			Me._Num_infe_J = Nothing
+			Me._NumServ_infe_J = Nothing
+			Me._DescrServ_infe_J = Nothing
+			Me._Unid_infe_J = Nothing
+			Me._Qtde_infe_J = Nothing
+			Me._ValUnit_infe_J = Nothing
+			Me._CalcImposto_infe_J = Nothing
+			Me._CFOP_infe_J = Nothing
+			Me._Tipo_infe_J = Nothing
+			Me._NumSTPis_infe_J = Nothing
+			Me._NumSTCofins_infe_J = Nothing
+			Me._ValBasePisCredito_infe_J = Nothing
+			Me._PorcPisCredito_infe_J = Nothing
+			Me._ValPisCredito_infe_J = Nothing
+			Me._ValBaseCofinsCredito_infe_J = Nothing
+			Me._PorcCofinsCredito_infe_J = Nothing
+			Me._ValCofinsCredito_infe_J = Nothing
+			Me._NaturezaCredito_infe_J = Nothing
+			Me._STPis_infe_J = Nothing
+			Me._STCofins_infe_J = Nothing
+			Me._NumApi_infe_J = Nothing
+			Me._NumMscPlc_infe_J = Nothing
+			Me._AnoPlc_infe_J = Nothing
+			Me._ContaPlc_infe_J = Nothing
 		End Sub
 
 		''' <summary>

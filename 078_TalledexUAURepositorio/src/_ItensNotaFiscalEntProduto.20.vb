@@ -11,8 +11,8 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
 
         ''' <summary>
         ''' One cache slot per column of the invoice-item product table. Nothing means the
-        ''' condition has not yet been requested through its property. Once set, a slot is never
-        ''' reset by any member shown here.
+        ''' condition has not yet been requested through its property. Once set, a slot is reset
+        ''' only by ClearJoinConditions.
         ''' </summary>
         Private _Empresa_infep_J As JoinCondition = Nothing
         Private _NumNfe_infep_J As JoinCondition = Nothing
@@ -174,12 +174,127 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
         End Sub
 
         ''' <summary>
-        ''' Empties the condition collection, but the cached fields above are not cleared. A
-        ''' column property that was read before this call keeps returning the same condition
-        ''' object afterwards, without going back to the tear-off.
+        ''' Empties the condition collection and sets the cached fields above back to
+        ''' Nothing. A column property read after this call goes back to the tear-off for a
+        ''' new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_infep_J = Nothing
+            _NumNfe_infep_J = Nothing
+            _Num_infep_J = Nothing
+            _NumProd_infep_J = Nothing
+            _DescrProd_infep_J = Nothing
+            _Unid_infep_J = Nothing
+            _Qtde_infep_J = Nothing
+            _ValUnit_infep_J = Nothing
+            _PorcDescProd_infep_J = Nothing
+            _ValTotProd_infep_J = Nothing
+            _PorcIPI_Infep_J = Nothing
+            _ValIpi_infep_J = Nothing
+            _IpiIncideICMS_infep_J = Nothing
+            _PorcICMS_Infep_J = Nothing
+            _PorcReduc_Infep_J = Nothing
+            _ValBaseIcms_Infep_J = Nothing
+            _ValIcmsProd_infep_J = Nothing
+            _St_infep_J = Nothing
+            _ClassFisc_infep_J = Nothing
+            _ValOutras_infep_J = Nothing
+            _ValIsenta_infep_J = Nothing
+            _NCM_infep_J = Nothing
+            _CFOP_infep_J = Nothing
+            _CreditaIPI_infep_J = Nothing
+            _PorcReducIPI_infep_J = Nothing
+            _ValBaseIPI_infep_J = Nothing
+            _ValOutrasIPI_infep_J = Nothing
+            _ValIsentaIPI_infep_J = Nothing
+            _ValFrete_infep_J = Nothing
+            _ValSeguro_infep_J = Nothing
+            _ValDespAcess_infep_J = Nothing
+            _ValDesconto_infep_J = Nothing
+            _ValBaseICMSFrete_infep_J = Nothing
+            _ValICMSFrete_infep_J = Nothing
+            _ValOutrasFrete_infep_J = Nothing
+            _ValIsentaFrete_infep_J = Nothing
+            _ValBaseICMSSeguro_infep_J = Nothing
+            _ValICMSSeguro_infep_J = Nothing
+            _ValOutrasSeguro_infep_J = Nothing
+            _ValIsentaSeguro_infep_J = Nothing
+            _ValBaseICMSDespAcess_infep_J = Nothing
+            _ValICMSDespAcess_infep_J = Nothing
+            _ValOutrasDespAcess_infep_J = Nothing
+            _ValIsentaDespAcess_infep_J = Nothing
+            _ValBaseICMSSub_infep_J = Nothing
+            _ValICMSSub_infep_J = Nothing
+            _PorcICMSSub_infep_J = Nothing
+            _Tipo_infep_J = Nothing
+            _NumSTPis_infep_J = Nothing
+            _NumSTCofins_infep_J = Nothing
+            _ValBasePisCredito_infep_J = Nothing
+            _PorcPisCredito_infep_J = Nothing
+            _ValPisCredito_infep_J = Nothing
+            _ValBaseCofinsCredito_infep_J = Nothing
+            _PorcCofinsCredito_infep_J = Nothing
+            _ValCofinsCredito_infep_J = Nothing
+            _NaturezaCredito_infep_J = Nothing
+            _STPis_infep_J = Nothing
+            _STCofins_infep_J = Nothing
+            _NumSTIcms_infep_J = Nothing
+            _ValTotBaseICMS_infep_J = Nothing
+            _ValTotICMS_infep_J = Nothing
+            _ValTotOutras_infep_J = Nothing
+            _ValTotIsenta_infep_J = Nothing
+            _CodigoEAN_infep_J = Nothing
+            _ModalidadeBaseICMS_infep_J = Nothing
+            _ModalidadeBaseICMSSub_infep_J = Nothing
+            _PorcMargemICMSSub_infep_J = Nothing
+            _PorcReducICMSSub_infep_J = Nothing
+            _StIPI_infep_J = Nothing
+            _MotivoDesoneracaoICMS_infep_J = Nothing
+            _CodNatOper_infep_J = Nothing
+            _NumSTIpi_infep_J = Nothing
+            _NumApi_infep_J = Nothing
+            _CEST_infep_J = Nothing
+            _NumCSOSN_infep_J = Nothing
+            _CSOSN_infep_J = Nothing
+            _OrigemProduto_infep_J = Nothing
+            _PorcCreditoSimplesNacional_infep_J = Nothing
+            _ValCreditoSimplesNacional_infep_J = Nothing
+            _ValBaseIPIFrete_infep_J = Nothing
+            _ValIPIFrete_infep_J = Nothing
+            _ValOutrasIPIFrete_infep_J = Nothing
+            _ValIsentaIPIFrete_infep_J = Nothing
+            _ValBaseIPISeguro_infep_J = Nothing
+            _ValIPISeguro_infep_J = Nothing
+            _ValOutrasIPISeguro_infep_J = Nothing
+            _ValIsentaIPISeguro_infep_J = Nothing
+            _ValBaseIPIDespAcess_infep_J = Nothing
+            _ValIPIDespAcess_infep_J = Nothing
+            _ValOutrasIPIDespAcess_infep_J = Nothing
+            _ValIsentaIPIDespAcess_infep_J = Nothing
+            _ValTotBaseIPI_infep_J = Nothing
+            _ValTotIPI_infep_J = Nothing
+            _ValTotOutrasIPI_infep_J = Nothing
+            _ValTotIsentaIPI_infep_J = Nothing
+            _NumMscPlc_infep_J = Nothing
+            _AnoPlc_infep_J = Nothing
+            _ContaPlc_infep_J = Nothing
+            _STCBS_infep_J = Nothing
+            _NumSTCBS_infep_J = Nothing
+            _ClassTribCBS_infep_J = Nothing
+            _NumCTCBS_infep_J = Nothing
+            _PorcCBS_infep_J = Nothing
+            _PorcCBSEfetiva_infep_J = Nothing
+            _PorcIBSUF_infep_J = Nothing
+            _PorcIBSUFEfetiva_infep_J = Nothing
+            _PorcIBSMunicipio_infep_J = Nothing
+            _PorcIBSMunicipioEfetiva_infep_J = Nothing
+            _ValBaseCBSIBS_infep_J = Nothing
+            _ValCBS_infep_J = Nothing
+            _ValIBSUF_infep_J = Nothing
+            _ValIBSMunicipio_infep_J = Nothing
+            _PorcentReducaoCBS_infep_J = Nothing
+            _PorcentReducaoIBS_infep_J = Nothing
         End Sub
 
         ''' <summary>

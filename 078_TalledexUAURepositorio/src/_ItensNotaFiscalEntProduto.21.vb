@@ -243,11 +243,11 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
         ''' </summary>
         Public ReadOnly Property PorcICMSSub_infep() As JoinCondition
             Get
-                ' Only Nothing triggers the fetch. A cached condition therefore stays in use even
-                ' if the JoinParameter's collection changes later, because nothing here resets the
-                ' field.
+                ' Only Nothing triggers the fetch. A cached condition therefore stays in use until
+                ' ClearJoinConditions sets the field back to Nothing, even if the JoinParameter's
+                ' collection changes in some other way.
                 If _PorcICMSSub_infep_J Is Nothing Then
-                    ' This is the only place the field is assigned, and it happens on first read.
+                    ' This is the only place the field gets a condition, on first read.
                     ' Whatever TearOff does to build the condition runs when this property is
                     ' first touched, not when the JoinClause is created.
                     _PorcICMSSub_infep_J = TearOff.PorcICMSSub_infep
@@ -909,7 +909,7 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
     
         ''' <summary>
         ''' This is the last cached column. A field left filled here keeps returning the same
-        ''' condition for the lifetime of this JoinClause instance.
+        ''' condition until ClearJoinConditions sets it back to Nothing.
         ''' </summary>
         Public ReadOnly Property PorcentReducaoIBS_infep() As JoinCondition
             Get

@@ -1237,6 +1237,12 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoDifICMS
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_infep_J = Nothing
+            _NumNfe_infep_J = Nothing
+            _Num_infep_J = Nothing
+            _ValContabil_infep_J = Nothing
+            _PorcDiferencaICMS_Infep_J = Nothing
+            _ValDiferencaICMS_infep_J = Nothing
         End Sub
 
 

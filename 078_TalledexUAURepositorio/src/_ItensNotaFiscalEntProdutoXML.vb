@@ -2293,6 +2293,24 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Identificador_infep_J = Nothing
+            Me._IdentificadorNFe_infep_J = Nothing
+            Me._CodigoProd_infep_J = Nothing
+            Me._DescrProd_infep_J = Nothing
+            Me._NCM_infep_J = Nothing
+            Me._CFOP_infep_J = Nothing
+            Me._Unid_infep_J = Nothing
+            Me._Qtde_infep_J = Nothing
+            Me._ValUnit_infep_J = Nothing
+            Me._ValTotProd_infep_J = Nothing
+            Me._CST_infep_J = Nothing
+            Me._CodigoEAN_infep_J = Nothing
+            Me._ValBaseICMS_Infep_J = Nothing
+            Me._PorcICMS_Infep_J = Nothing
+            Me._ValICMS_infep_J = Nothing
+            Me._ValBaseIPI_infep_J = Nothing
+            Me._PorcIPI_Infep_J = Nothing
+            Me._ValIPI_infep_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -828,6 +828,12 @@ Public MustInherit Class _ItensNotaFiscalEntServicoXML
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Identificador_infes_J = Nothing
+            Me._IdentificadorNFe_infes_J = Nothing
+            Me._DescrServ_infep_J = Nothing
+            Me._Qtde_infep_J = Nothing
+            Me._ValUnit_infep_J = Nothing
+            Me._ValTotServ_infep_J = Nothing
 
         End Sub
 

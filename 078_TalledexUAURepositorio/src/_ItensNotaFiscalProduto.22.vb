@@ -51,13 +51,147 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
         End Sub
 
         ''' <summary>
-        ''' Only the join parameter's condition dictionary is emptied. The cached fields behind the
-        ''' properties below and the TearOff instance are not reset, so a property read after this
-        ''' call still returns the instance it returned before the clear. Protected, so only derived
-        ''' classes can clear.
+        ''' The join parameter's condition dictionary is emptied and the cached fields behind the
+        ''' properties below are set back to Nothing, so a property read after this call registers a
+        ''' new condition. The TearOff instance is kept. Protected, so only derived classes can
+        ''' clear.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_infp_J = Nothing
+            _NumNf_infp_J = Nothing
+            _Num_infp_J = Nothing
+            _NumProd_infp_J = Nothing
+            _DescrProd_infp_J = Nothing
+            _Unid_infp_J = Nothing
+            _Qtde_infp_J = Nothing
+            _ValUnit_infp_J = Nothing
+            _PorcDescProd_infp_J = Nothing
+            _ValTotProd_infp_J = Nothing
+            _PorcIPI_Infp_J = Nothing
+            _ValIpi_infp_J = Nothing
+            _IpiIncideICMS_infp_J = Nothing
+            _PorcICMS_Infp_J = Nothing
+            _PorcReduc_Infp_J = Nothing
+            _ValBaseIcms_Infp_J = Nothing
+            _ValIcmsProd_infp_J = Nothing
+            _St_infp_J = Nothing
+            _ClassFisc_infp_J = Nothing
+            _ValOutras_infp_J = Nothing
+            _ValIsenta_infp_J = Nothing
+            _NCM_infp_J = Nothing
+            _ExTIPI_infp_J = Nothing
+            _CFOP_infp_J = Nothing
+            _IVA_infp_J = Nothing
+            _DebitaIPI_infp_J = Nothing
+            _PorcReducIPI_infp_J = Nothing
+            _ValBaseIPI_infp_J = Nothing
+            _ValOutrasIPI_infp_J = Nothing
+            _ValIsentaIPI_infp_J = Nothing
+            _ValFrete_infp_J = Nothing
+            _ValSeguro_infp_J = Nothing
+            _ValDespAcess_infp_J = Nothing
+            _ValDesconto_infp_J = Nothing
+            _ValBaseICMSFrete_infp_J = Nothing
+            _ValICMSFrete_infp_J = Nothing
+            _ValOutrasFrete_infp_J = Nothing
+            _ValIsentaFrete_infp_J = Nothing
+            _ValBaseICMSSeguro_infp_J = Nothing
+            _ValICMSSeguro_infp_J = Nothing
+            _ValOutrasSeguro_infp_J = Nothing
+            _ValIsentaSeguro_infp_J = Nothing
+            _ValBaseICMSDespAcess_infp_J = Nothing
+            _ValICMSDespAcess_infp_J = Nothing
+            _ValOutrasDespAcess_infp_J = Nothing
+            _ValIsentaDespAcess_infp_J = Nothing
+            _ValBaseICMSSub_infp_J = Nothing
+            _ValICMSSub_infp_J = Nothing
+            _PorcICMSSub_infp_J = Nothing
+            _Tipo_infp_J = Nothing
+            _NumSTPis_infp_J = Nothing
+            _NumSTCofins_infp_J = Nothing
+            _ValBasePisDebito_infp_J = Nothing
+            _PorcPisDebito_infp_J = Nothing
+            _ValPisDebito_infp_J = Nothing
+            _ValBaseCofinsDebito_infp_J = Nothing
+            _PorcCofinsDebito_infp_J = Nothing
+            _ValCofinsDebito_infp_J = Nothing
+            _CodigoEAN_infp_J = Nothing
+            _ModalidadeBaseICMS_infp_J = Nothing
+            _ModalidadeBaseICMSSub_infp_J = Nothing
+            _PorcMargemICMSSub_infp_J = Nothing
+            _PorcReducICMSSub_infp_J = Nothing
+            _StIPI_infp_J = Nothing
+            _MotivoDesoneracaoICMS_infp_J = Nothing
+            _STPis_infp_J = Nothing
+            _STCofins_infp_J = Nothing
+            _NumSTIcms_infp_J = Nothing
+            _ValTotBaseICMS_infp_J = Nothing
+            _ValTotICMS_infp_J = Nothing
+            _ValTotOutras_infp_J = Nothing
+            _ValTotIsenta_infp_J = Nothing
+            _CodNatOper_infp_J = Nothing
+            _NumSTIpi_infp_J = Nothing
+            _NumApi_infp_J = Nothing
+            _CEST_infp_J = Nothing
+            _NumCSOSN_infp_J = Nothing
+            _CSOSN_infp_J = Nothing
+            _OrigemProduto_infp_J = Nothing
+            _PorcCreditoSimplesNacional_infp_J = Nothing
+            _ValCreditoSimplesNacional_infp_J = Nothing
+            _ValBaseIPIFrete_infp_J = Nothing
+            _ValIPIFrete_infp_J = Nothing
+            _ValOutrasIPIFrete_infp_J = Nothing
+            _ValIsentaIPIFrete_infp_J = Nothing
+            _ValBaseIPISeguro_infp_J = Nothing
+            _ValIPISeguro_infp_J = Nothing
+            _ValOutrasIPISeguro_infp_J = Nothing
+            _ValIsentaIPISeguro_infp_J = Nothing
+            _ValBaseIPIDespAcess_infp_J = Nothing
+            _ValIPIDespAcess_infp_J = Nothing
+            _ValOutrasIPIDespAcess_infp_J = Nothing
+            _ValIsentaIPIDespAcess_infp_J = Nothing
+            _ValTotBaseIPI_infp_J = Nothing
+            _ValTotIPI_infp_J = Nothing
+            _ValTotOutrasIPI_infp_J = Nothing
+            _ValTotIsentaIPI_infp_J = Nothing
+            _NumMscPlc_infp_J = Nothing
+            _AnoPlc_infp_J = Nothing
+            _ContaPlc_infp_J = Nothing
+            _PorcICMSInter_infp_J = Nothing
+            _PorcICMSUFDest_infp_J = Nothing
+            _ValBaseICMSUFDest_infp_J = Nothing
+            _ValICMSUFDest_infp_J = Nothing
+            _PorcICMSDiferido_infp_J = Nothing
+            _ValICMSDiferido_infp_J = Nothing
+            _CodigoTbfi_infp_J = Nothing
+            _ValCMSDesonerado_infp_J = Nothing
+            _STCBS_infp_J = Nothing
+            _NumSTCBS_infp_J = Nothing
+            _ClassTribCBS_infp_J = Nothing
+            _NumCTCBS_infp_J = Nothing
+            _PorcCBS_infp_J = Nothing
+            _PorcCBSEfetiva_infp_J = Nothing
+            _PorcIBSUF_infp_J = Nothing
+            _PorcIBSUFEfetiva_infp_J = Nothing
+            _PorcIBSMunicipio_infp_J = Nothing
+            _PorcIBSMunicipioEfetiva_infp_J = Nothing
+            _ValBaseCBSIBS_infp_J = Nothing
+            _ValCBS_infp_J = Nothing
+            _ValIBSUF_infp_J = Nothing
+            _ValIBSMunicipio_infp_J = Nothing
+            _PorcentReducaoCBS_infp_J = Nothing
+            _PorcentReducaoIBS_infp_J = Nothing
+            _STCBSReg_infp_J = Nothing
+            _NumSTCBSReg_infp_J = Nothing
+            _ClassTribCBSReg_infp_J = Nothing
+            _NumCTCBSReg_infp_J = Nothing
+            _PorcCBSReg_infp_J = Nothing
+            _PorcIBSUFReg_infp_J = Nothing
+            _PorcIBSMunicipioReg_infp_J = Nothing
+            _ValCBSReg_infp_J = Nothing
+            _ValIBSUFReg_infp_J = Nothing
+            _ValIBSMunicipioReg_infp_J = Nothing
         End Sub
 
         ''' <summary>
@@ -114,7 +248,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
         ''' Each property below follows this pattern: the first read asks TearOff for the condition
         ''' and keeps it in a private field, and later reads return that same instance without
         ''' asking TearOff again. A Nothing result is not kept, so the next read asks TearOff again.
-        ''' One JoinClause therefore hands out one instance per column for its whole life.
+        ''' One JoinClause therefore hands out one instance per column until ClearJoinConditions.
         ''' </summary>
         Private _Empresa_infp_J As JoinCondition = Nothing
         Public ReadOnly Property Empresa_infp() As JoinCondition

@@ -14,7 +14,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
 			Get
 				' Only a field that is still Nothing triggers a fetch. Once it holds a
 				' condition, TearOff is not asked again for this column for as long as this
-				' JoinClause lives.
+				' JoinClause lives, or until ClearJoinConditions resets the field.
 				If Me._OrigemProduto_infp_J Is Nothing Then Me._OrigemProduto_infp_J = Me.TearOff.OrigemProduto_infp
 				' Each property must use its own backing field. If a getter is copied and the
 				' old field name is left in place, two columns share one cached condition, and

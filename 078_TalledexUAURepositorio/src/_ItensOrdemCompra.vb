@@ -1910,6 +1910,22 @@ Public MustInherit Class _ItensOrdemCompra
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_Ioc_J = Nothing
+            Me._Obra_Ioc_J = Nothing
+            Me._NumeroOC_Ioc_J = Nothing
+            Me._Item_Ioc_J = Nothing
+            Me._CodInsumo_Ioc_J = Nothing
+            Me._Unidade_Ioc_J = Nothing
+            Me._Qtde_Ioc_J = Nothing
+            Me._Preco_Ioc_J = Nothing
+            Me._Cotacao_Ioc_J = Nothing
+            Me._ObsInsumo_Ioc_J = Nothing
+            Me._QtdeTrans_Ioc_J = Nothing
+            Me._QtdeAMais_Ioc_J = Nothing
+            Me._ValorIpi_Ioc_J = Nothing
+            Me._PorcIpi_Ioc_J = Nothing
+            Me._PorcIcms_Ioc_J = Nothing
+            Me._ValorIcms_Ioc_J = Nothing
         End Sub
 
 

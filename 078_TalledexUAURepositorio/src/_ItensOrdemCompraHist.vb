@@ -1470,6 +1470,15 @@ Public MustInherit Class _ItensOrdemCompraHist
 		''' </summary>
 		Protected Overloads Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_IocH_J = Nothing
+			_Obra_IocH_J = Nothing
+			_NumeroOC_IocH_J = Nothing
+			_Item_IocH_J = Nothing
+			_CodInsumo_IocH_J = Nothing
+			_Num_IocH_J = Nothing
+			_Preco_IocH_J = Nothing
+			_UsrCad_IocH_J = Nothing
+			_DataCad_IocH_J = Nothing
 		End Sub
 		
 		Public Overloads Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

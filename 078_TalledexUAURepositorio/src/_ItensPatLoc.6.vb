@@ -579,6 +579,37 @@ Partial Public MustInherit Class _ItensPatLoc
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpLoc_ItensLoc_J = Nothing
+			Me._ObraLoc_ItensLoc_J = Nothing
+			Me._CodLoc_ItensLoc_J = Nothing
+			Me._NumPat_ItensLoc_J = Nothing
+			Me._CodIns_ItensLoc_J = Nothing
+			Me._NumSolic_ItensLoc_J = Nothing
+			Me._PrecoLoc_ItensLoc_J = Nothing
+			Me._DataIni_ItensLoc_J = Nothing
+			Me._DataFim_ItensLoc_J = Nothing
+			Me._Status_ItensLoc_J = Nothing
+			Me._UsrAlt_ItensLoc_J = Nothing
+			Me._DataAlt_ItensLoc_J = Nothing
+			Me._UsrEntr_ItensLoc_J = Nothing
+			Me._UsrDev_ItensLoc_J = Nothing
+			Me._DataEntr_ItensLoc_J = Nothing
+			Me._DataDev_ItensLoc_J = Nothing
+			Me._Obs_ItensLoc_J = Nothing
+			Me._Anexos_ItensLoc_J = Nothing
+			Me._UsrReceb_ItensLoc_J = Nothing
+			Me._DataReceb_ItensLoc_J = Nothing
+			Me._DataCadReceb_ItensLoc_J = Nothing
+			Me._ObsReceb_ItensLoc_J = Nothing
+			Me._ObsDev_ItensLoc_J = Nothing
+			Me._CodRespEq_ItensLoc_J = Nothing
+			Me._DataRespEq_ItensLoc_J = Nothing
+			Me._CodLocArm_ItensLoc_J = Nothing
+			Me._QtdeTempoLoc_ItensLoc_J = Nothing
+			Me._PrecoLocImprodutivo_Pat_J = Nothing
+			Me._ValorAcresc_ItensLoc_J = Nothing
+			Me._ValorDesc_ItensLoc_J = Nothing
+			Me._ValorTotal_ItensLoc_J = Nothing
 		End Sub
 
 		''' <summary>

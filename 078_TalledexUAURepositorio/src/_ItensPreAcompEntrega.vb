@@ -728,6 +728,11 @@ Public MustInherit Class _ItensPreAcompEntrega
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_ipae_J = Nothing
+            _NumPae_ipae_J = Nothing
+            _CodItemProc_ipae_J = Nothing
+            _QtdeProc_ipae_J = Nothing
+            _ValUnitProc_ipae_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(

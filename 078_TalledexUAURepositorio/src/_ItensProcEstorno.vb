@@ -1272,6 +1272,17 @@ MustInherit Public Class _ItensProcEstorno
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodInsProc_Item_J = Nothing
+			_NumProc_Item_J = Nothing
+			_Empresa_item_J = Nothing
+			_ObraProc_Item_J = Nothing
+			_QtdeProc_Item_J = Nothing
+			_ValUnitProc_Item_J = Nothing
+			_ValDiferenca_Item_J = Nothing
+			_SubTotal_Item_J = Nothing
+			_UnidProc_Item_J = Nothing
+			_Total_Item_J = Nothing
+			_CategMovFin_Item_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _ItensProcEstorno.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

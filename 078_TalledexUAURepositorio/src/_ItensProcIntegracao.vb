@@ -1376,6 +1376,14 @@ Public MustInherit Class _ItensProcIntegracao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_item_J = Nothing
+            Me._NumProc_item_J = Nothing
+            Me._ObraProc_item_J = Nothing
+            Me._CodInsProc_item_J = Nothing
+            Me._QtdeProc_item_J = Nothing
+            Me._ValUnitProc_item_J = Nothing
+            Me._SubTotal_item_J = Nothing
+            Me._CategMovFin_item_J = Nothing
         End Sub
 
         ''' <summary>

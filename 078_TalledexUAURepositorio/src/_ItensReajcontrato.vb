@@ -976,6 +976,11 @@ Public MustInherit Class _ItensReajcontrato
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_item_J = Nothing
+			Me._Contrato_item_J = Nothing
+			Me._CodReaj_item_J = Nothing
+			Me._DtBase_item_J = Nothing
+			Me._Indice_item_J = Nothing
 		End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

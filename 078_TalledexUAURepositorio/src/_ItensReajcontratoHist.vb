@@ -568,6 +568,12 @@ Public MustInherit Class _ItensReajcontratoHist
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_itemHist_J = Nothing
+            Me._Contrato_itemHist_J = Nothing
+            Me._NumHist_itemHist_J = Nothing
+            Me._CodReaj_itemHist_J = Nothing
+            Me._DtBase_itemHist_J = Nothing
+            Me._Indice_itemHist_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -754,11 +754,22 @@ Public MustInherit Class _ItensReaproveitamentoCompra
 					Me._joinparameter.ClearResultColumnFromJoinedTable()
 				End Sub
 				''' <summary>
-				''' Only the JoinParameter dictionary is cleared; the cached _J fields keep the
-				''' condition objects they already hold.
+				''' The JoinParameter dictionary is cleared and the cached _J fields are set
+				''' back to Nothing.
 				''' </summary>
 				Protected Sub ClearJoinConditions()
 					Me._joinparameter.JoinConditions.Clear()
+					Me._Empresa_irc_J = Nothing
+					Me._Obra_irc_J = Nothing
+					Me._Cotacao_irc_J = Nothing
+					Me._NumSimulacao_irc_J = Nothing
+					Me._CodInsumo_irc_J = Nothing
+					Me._CodFornecedor_irc_J = Nothing
+					Me._Condicao_irc_J = Nothing
+					Me._NumPedido_irc_J = Nothing
+					Me._ItemPed_irc_J = Nothing
+					Me._TipoReaprov_irc_J = Nothing
+					Me._NumPedidoOrigem_irc_J = Nothing
 				End Sub
 						
 				''' <summary>

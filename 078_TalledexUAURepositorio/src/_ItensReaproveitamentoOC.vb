@@ -1341,6 +1341,14 @@ Public MustInherit Class _ItensReaproveitamentoOC
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_iroc_J = Nothing
+			Me._Obra_iroc_J = Nothing
+			Me._NumeroOC_iroc_J = Nothing
+			Me._ItemOc_iroc_J = Nothing
+			Me._CodInsumo_iroc_J = Nothing
+			Me._NumPedido_iroc_J = Nothing
+			Me._ItemPed_iroc_J = Nothing
+			Me._NumPedidoOrigem_iroc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -700,6 +700,19 @@ Public MustInherit Class _ItensRecebidas
 		'Limpar condições de junção
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_itr_J = Nothing
+			_NumVend_Itr_J = Nothing
+			_Obra_Itr_J = Nothing
+			_Produto_Itr_J = Nothing
+			_CodPerson_Itr_J = Nothing
+			_PrecoProc_Itr_J = Nothing
+			_Qtde_Itr_J = Nothing
+			_Contrato_Itr_J = Nothing
+			_Item_Itr_J = Nothing
+			_ValComissaoDir_itr_J = Nothing
+			_PorcentComissao_itr_J = Nothing
+			_PorcentItem_itr_J = Nothing
+			_UnicoItemDimob_itr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -977,6 +977,21 @@ Public MustInherit Class _ItensRequisicoes
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_ireq_J = Nothing
+            Me._NumRequisicao_ireq_J = Nothing
+            Me._NumItem_ireq_J = Nothing
+            Me._Ins_ireq_J = Nothing
+            Me._NumProc_ireq_J = Nothing
+            Me._NumOC_ireq_J = Nothing
+            Me._NumCot_ireq_J = Nothing
+            Me._Qtde_ireq_J = Nothing
+            Me._ValPreco_ireq_J = Nothing
+            Me._NumEst_ireq_J = Nothing
+            Me._Status_ireq_J = Nothing
+            Me._NumMnt_ireq_J = Nothing
+            Me._NumPat_ireq_J = Nothing
+            Me._NumItemMnt_ireq_J = Nothing
+            Me._MESPL_IREQ_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

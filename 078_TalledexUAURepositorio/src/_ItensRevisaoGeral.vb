@@ -978,6 +978,15 @@ Public MustInherit Class _ItensRevisaoGeral
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_ItemRevGer_J = Nothing
+            Me._CodRevGer_ItemRevGer_J = Nothing
+            Me._CodIns_ItemRevGer_J = Nothing
+            Me._Quantidade_ItemRevGer_J = Nothing
+            Me._CodUn_ItemRevGer_J = Nothing
+            Me._Tarefa_ItemRevGer_J = Nothing
+            Me._CodSubGrPat_ItemRevGer_J = Nothing
+            Me._DataAlt_ItemRevGer_J = Nothing
+            Me._UsrAlt_ItemRevGer_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1365,6 +1365,16 @@ Public MustInherit Class _ItensRevisaoPatrimonio
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumPat_ItensRevPat_J = Nothing
+            Me._CodRevGer_ItensRevPat_J = Nothing
+            Me._CodIns_ItensRevPat_J = Nothing
+            Me._Quantidade_ItensRevPat_J = Nothing
+            Me._CodUn_ItensRevPat_J = Nothing
+            Me._Tarefa_ItensRevPat_J = Nothing
+            Me._CodSubGrPat_ItensRevPat_J = Nothing
+            Me._DataAlt_ItensRevPat_J = Nothing
+            Me._UsrAlt_ItensRevPat_J = Nothing
+            Me._NumSeq_ItensRevPat_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

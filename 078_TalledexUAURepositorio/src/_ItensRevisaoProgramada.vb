@@ -1455,10 +1455,23 @@ Public MustInherit Class _ItensRevisaoProgramada
 
         ''' <summary>
         ''' Protected, so only derived join clauses can empty the conditions. The _J fields of this
-        ''' clause keep the conditions they already hold.
+        ''' clause are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodRevProg_ItensRevProg_J = Nothing
+            Me._NumPat_ItensRevProg_J = Nothing
+            Me._NumRevProg_ItensRevProg_J = Nothing
+            Me._NumSeq_ItensRevProg_J = Nothing
+            Me._CodIns_ItensRevProg_J = Nothing
+            Me._Quantidade_ItensRevProg_J = Nothing
+            Me._CodUn_ItensRevProg_J = Nothing
+            Me._ValorUnit_ItensRevProg_J = Nothing
+            Me._Tarefa_ItensRevProg_J = Nothing
+            Me._Origem_ItensRevProg_J = Nothing
+            Me._CodSubGrPat_ItensRevProg_J = Nothing
+            Me._DataAlt_ItensRevProg_J = Nothing
+            Me._UsrAlt_ItensRevProg_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1355,6 +1355,19 @@ Public MustInherit Class _ItensSimulados
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_sim_J = Nothing
+            Me._Cotacao_sim_J = Nothing
+            Me._NumSimu_sim_J = Nothing
+            Me._CodIns_Sim_J = Nothing
+            Me._CodForn_Sim_J = Nothing
+            Me._Condicao_Sim_J = Nothing
+            Me._QtdeSimu_Sim_J = Nothing
+            Me._Aprovado_Sim_J = Nothing
+            Me._Preco_Sim_J = Nothing
+            Me._Ipi_Sim_J = Nothing
+            Me._Contrato_sim_J = Nothing
+            Me._NumAditivo_sim_J = Nothing
+            Me._Anexos_Sim_J = Nothing
 
         End Sub
 

@@ -1249,6 +1249,19 @@ Public MustInherit Class _ItensSimuladosConf
 				
 		Protected Sub ClearJoinConditions()		
 			Me._joinparameter.JoinConditions.Clear()			
+			Me._Empresa_Simc_J = Nothing
+			Me._Obra_Simc_J = Nothing
+			Me._Cotacao_simc_J = Nothing
+			Me._NumSimu_Simc_J = Nothing
+			Me._CodIns_Simc_J = Nothing
+			Me._CodForn_Simc_J = Nothing
+			Me._Condicao_Simc_J = Nothing
+			Me._QtdeSimu_Simc_J = Nothing
+			Me._Aprovado_Simc_J = Nothing
+			Me._Preco_Simc_J = Nothing
+			Me._Ipi_Simc_J = Nothing
+			Me._ObraFisc_Simc_J = Nothing
+			Me._Status_simc_J = Nothing
 		End Sub	
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

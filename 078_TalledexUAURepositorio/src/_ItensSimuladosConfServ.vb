@@ -1360,6 +1360,17 @@ Public MustInherit Class _ItensSimuladosConfServ
 		Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_SimcServ_J = Nothing
+            Me._Obra_SimcServ_J = Nothing
+            Me._Cotacao_SimcServ_J = Nothing
+            Me._NumSimu_SimcServ_J = Nothing
+            Me._Serv_SimcServ_J = Nothing
+            Me._CodForn_SimcServ_J = Nothing
+            Me._QtdeSimu_SimcServ_J = Nothing
+            Me._Aprovado_SimcServ_J = Nothing
+            Me._Preco_SimcServ_J = Nothing
+            Me._Status_SimcServ_J = Nothing
+            Me._Condicao_SimcServ_J = Nothing
 
         End Sub
 

@@ -1301,6 +1301,17 @@ Public MustInherit Class _ItensSimuladosServ
 
         Protected Sub ClearJoinConditions()
                _joinparameter.JoinConditions.Clear()
+               _Empresa_SimServ_J = Nothing
+               _Cotacao_SimServ_J = Nothing
+               _NumSimu_SimServ_J = Nothing
+               _Serv_SimServ_J = Nothing
+               _CodForn_SimServ_J = Nothing
+               _QtdeSimu_SimServ_J = Nothing
+               _Aprovado_SimServ_J = Nothing
+               _Preco_SimServ_J = Nothing
+               _Contrato_simServ_J = Nothing
+               _NumAditivo_simServ_J = Nothing
+               _Condicao_SimServ_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause as JoinClause ,ColumnParameter as UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

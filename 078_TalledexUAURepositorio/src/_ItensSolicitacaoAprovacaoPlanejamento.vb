@@ -2380,6 +2380,33 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 #Enable Warning
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_isap_J = Nothing
+			_Empresa_isap_J = Nothing
+			_Obra_isap_J = Nothing
+			_PLMes_isap_J = Nothing
+			_Ins_isap_J = Nothing
+			_Item_isap_J = Nothing
+			_Comp_isap_J = Nothing
+			_Prod_isap_J = Nothing
+			_Contrato_isap_J = Nothing
+			_NumSap_isap_J = Nothing
+			_Observacao_isap_J = Nothing
+			_TotalPlanejado_isap_J = Nothing
+			_SaldoPlanejado_isap_J = Nothing
+			_ValorSolicitado_isap_J = Nothing
+			_ValorAprovado_isap_J = Nothing
+			_QdadeAnterior_isap_J = Nothing
+			_QdadeSolicitada_isap_J = Nothing
+			_QdadeAprovada_isap_J = Nothing
+			_CoefAnterior_isap_J = Nothing
+			_CoefSolicitado_isap_J = Nothing
+			_CoefAprovado_isap_J = Nothing
+			_PrecoAnterior_isap_J = Nothing
+			_PrecoSolicitado_isap_J = Nothing
+			_PrecoAprovado_isap_J = Nothing
+			_ReajusteSolicitacao_isap_J = Nothing
+			_Anexo_isap_J = Nothing
+			_SelecaoAprovacao_isap_J = Nothing
 		End Sub
 #Disable Warning
 		''' <summary>

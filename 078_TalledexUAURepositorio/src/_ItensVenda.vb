@@ -1837,6 +1837,19 @@ Public MustInherit Class _ItensVenda
             ' Clears every condition on the join parameter, including those added through other
             ' wrappers over the same parameter.
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_itv_J = Nothing
+            Me._NumVend_Itv_J = Nothing
+            Me._Obra_Itv_J = Nothing
+            Me._Produto_Itv_J = Nothing
+            Me._CodPerson_Itv_J = Nothing
+            Me._PrecoProc_Itv_J = Nothing
+            Me._Qtde_Itv_J = Nothing
+            Me._Contrato_Itv_J = Nothing
+            Me._Item_Itv_J = Nothing
+            Me._ValComissaoDir_Itv_J = Nothing
+            Me._PorcentComissao_itv_J = Nothing
+            Me._PorcentItem_itv_J = Nothing
+            Me._UnicoItemDimob_itv_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(FromJoinClause As JoinClause , ByVal ColumnParameter As Parameter , Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

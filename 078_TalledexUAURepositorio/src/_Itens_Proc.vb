@@ -1499,6 +1499,20 @@ Public MustInherit Class _Itens_Proc
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_item_J = Nothing
+			Me._NumProc_Item_J = Nothing
+			Me._ObraProc_Item_J = Nothing
+			Me._CodInsProc_Item_J = Nothing
+			Me._NumCotProc_Item_J = Nothing
+			Me._QtdeProc_Item_J = Nothing
+			Me._ValUnitProc_Item_J = Nothing
+			Me._CapInsProc_Item_J = Nothing
+			Me._UnidProc_Item_J = Nothing
+			Me._ValDiferenca_Item_J = Nothing
+			Me._SubTotal_Item_J = Nothing
+			Me._Total_Item_J = Nothing
+			Me._ItemContProc_Item_J = Nothing
+			Me._CategMovFin_Item_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2218,6 +2218,24 @@ Public MustInherit Class _JornadaTrabalho
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()			
+			_NumJorn_JorTr_J = Nothing
+			_Desc_JorTr_J = Nothing
+			_TipoJornada_JorTr_J = Nothing
+			_DescTipoJornada_JorTr_J = Nothing
+			_EntraJornada_JorTr_J = Nothing
+			_SaidaJornada_JorTr_J = Nothing
+			_DurJornadaHor_JorTr_J = Nothing
+			_VariacaoEntrada_JorTr_J = Nothing
+			_VariacaoSaida_JorTr_J = Nothing
+			_DurJornadaMin_JorTr_J = Nothing
+			_TipoIntervalo_JorTr_J = Nothing
+			_InicioIntervalo_JorTr_J = Nothing
+			_TerminoIntervalo_JorTr_J = Nothing
+			_DurIntervaloHor_JorTr_J = Nothing
+			_DurIntervaloMin_JorTr_J = Nothing
+			_DataAlt_JorTr_J = Nothing
+			_UsrAlt_JorTr_J = Nothing
+			_PerHorFlexivel_JorTr_J = Nothing
 		End Sub
 
 		Public Overloads Function AddJoinCondition(ByVal FromJoinClause AS JoinClause, Byval ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 

@@ -2617,6 +2617,27 @@ End Property
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumJorn_JorTrEmp_J = Nothing
+			Me._CodEmp_JorTrEmp_J = Nothing
+			Me._Desc_JorTrEmp_J = Nothing
+			Me._TipoJornada_JorTrEmp_J = Nothing
+			Me._DescTipoJornada_JorTrEmp_J = Nothing
+			Me._EntraJornada_JorTrEmp_J = Nothing
+			Me._SaidaJornada_JorTrEmp_J = Nothing
+			Me._DurJornadaHor_JorTrEmp_J = Nothing
+			Me._VariacaoEntrada_JorTrEmp_J = Nothing
+			Me._VariacaoSaida_JorTrEmp_J = Nothing
+			Me._DurJornadaMin_JorTrEmp_J = Nothing
+			Me._TipoIntervalo_JorTrEmp_J = Nothing
+			Me._InicioIntervalo_JorTrEmp_J = Nothing
+			Me._TerminoIntervalo_JorTrEmp_J = Nothing
+			Me._DurIntervaloHor_JorTrEmp_J = Nothing
+			Me._DurIntervaloMin_JorTrEmp_J = Nothing
+			Me._DataAlt_JorTrEmp_J = Nothing
+			Me._UsrAlt_JorTrEmp_J = Nothing
+			Me._PerHorFlexivel_JorTrEmp_J = Nothing
+			Me._DataInicio_JorTrEmp_J = Nothing
+			Me._DataTermino_JorTrEmp_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1046,6 +1046,12 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_JusAp_J = Nothing
+            _NumJustificativaPadrao_JusAp_J = Nothing
+            _UsuarioCad_JusAp_J = Nothing
+            _Justificativa_JusAP_J = Nothing
+            _DataCad_JustAp_J = Nothing
+            _TipoJus_JusAP_J = Nothing
 
         End Sub
 

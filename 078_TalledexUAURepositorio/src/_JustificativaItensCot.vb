@@ -1179,6 +1179,18 @@ Public MustInherit Class _JustificativaItensCot
 #Region "Method for adding conditions to join statements"
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_jus_J = Nothing
+            Me._Empresa_jus_J = Nothing
+            Me._Obra_jus_J = Nothing
+            Me._Insumo_jus_J = Nothing
+            Me._NumPedido_jus_J = Nothing
+            Me._ItemPed_jus_J = Nothing
+            Me._TipoItem_jus_J = Nothing
+            Me._Justificativa_jus_J = Nothing
+            Me._Tipo_jus_J = Nothing
+            Me._DataCad_jus_J = Nothing
+            Me._UsrCad_jus_J = Nothing
+            Me._NumJustificativaPadrao_jus_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1574,10 +1574,20 @@ Public ReadOnly Property Where As WhereClause
 
         ''' <summary>
         ''' Removes every condition on the underlying join parameter, including those created
-        ''' through the tear-off and its cache. The cached _J fields are not cleared here.
+        ''' through the tear-off and its cache. The cached _J fields are reset here too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_jrfd_J = Nothing
+            _Empresa_jrfd_J = Nothing
+            _Obra_jrfd_J = Nothing
+            _NumPed_jrfd_J = Nothing
+            _NumReq_jrfd_J = Nothing
+            _TipoJus_jrfd_J = Nothing
+            _NumJusPadrao_jrfd_J = Nothing
+            _Justificativa_jrfd_J = Nothing
+            _DataCad_jrfd_J = Nothing
+            _UrsCad_jrfd_J = Nothing
         End Sub 
         Public Sub New(ByVal JParameter As JoinParameter)
             Me._joinparameter = JParameter

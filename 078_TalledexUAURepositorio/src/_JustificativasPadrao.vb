@@ -808,6 +808,11 @@ Public MustInherit Class _JustificativasPadrao
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Num_jp_J = Nothing
+            _Descricao_jp_J = Nothing
+            _Anexo_jp_J = Nothing
+            _AtivoInativo_jp_J = Nothing
+            _Tipo_jp_J = Nothing
 
         End Sub
 

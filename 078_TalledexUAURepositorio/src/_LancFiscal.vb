@@ -1169,6 +1169,29 @@ Public MustInherit Class _LancFiscal
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_lf_J = Nothing
+            Me._Empresa_lf_J = Nothing
+            Me._Data_lf_J = Nothing
+            Me._Valor_lf_J = Nothing
+            Me._Usr_lf_J = Nothing
+            Me._Conta_lf_J = Nothing
+            Me._Acao_lf_J = Nothing
+            Me._Obs_lf_J = Nothing
+            Me._Doc_lf_J = Nothing
+            Me._Tipo_lf_J = Nothing
+            Me._Obra_lf_J = Nothing
+            Me._MesFisc_lf_J = Nothing
+            Me._NumCheque_lf_J = Nothing
+            Me._TipoProc_lf_J = Nothing
+            Me._CategMovFin_Lf_J = Nothing
+            Me._NumSeq_lf_J = Nothing
+            Me._IDLanc_lf_J = Nothing
+            Me._ContaCPartida_lf_J = Nothing
+            Me._Ano_lf_J = Nothing
+            Me._Historico_lf_J = Nothing
+            Me._NumMsc_lf_J = Nothing
+            Me._EmpresaInvestida_lf_J = Nothing
+            Me._DataCad_lf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

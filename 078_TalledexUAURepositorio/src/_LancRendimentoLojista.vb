@@ -1482,6 +1482,19 @@ Public class ColumnNames
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me.m_Obra_lrj_J = Nothing
+            Me.m_Empresa_lrj_J = Nothing
+            Me.m_NumVend_lrj_J = Nothing
+            Me.m_DataLanc_lrj_J = Nothing
+            Me.m_ValLojista_lrj_J = Nothing
+            Me.m_ValAferido_lrj_J = Nothing
+            Me.m_Status_lrj_J = Nothing
+            Me.m_UsrAprov_lrj_J = Nothing
+            Me.m_DataAprov_lrj_J = Nothing
+            Me.m_ObsAbono_lrj_J = Nothing
+            Me.m_UsrCad_lrj_J = Nothing
+            Me.m_DataCad_lrj_J = Nothing
+            Me.m_Anexos_lrj_J = Nothing
         End Sub
 
 

@@ -2894,6 +2894,26 @@ Public MustInherit Class _LancSocietario
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ls_J = Nothing
+            Me._Empresa_ls_J = Nothing
+            Me._Data_ls_J = Nothing
+            Me._ValLanc_ls_J = Nothing
+            Me._UsrCad_ls_J = Nothing
+            Me._Conta_ls_J = Nothing
+            Me._Acao_ls_J = Nothing
+            Me._Obs_ls_J = Nothing
+            Me._Tipo_ls_J = Nothing
+            Me._Obra_ls_J = Nothing
+            Me._MesFisc_ls_J = Nothing
+            Me._TipoProc_ls_J = Nothing
+            Me._NumSeq_ls_J = Nothing
+            Me._IDLanc_ls_J = Nothing
+            Me._ContaCPartida_ls_J = Nothing
+            Me._Ano_ls_J = Nothing
+            Me._Historico_ls_J = Nothing
+            Me._NumMsc_ls_J = Nothing
+            Me._EmpresaInvestida_ls_J = Nothing
+            Me._DataCad_ls_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As DAL.JoinCondition

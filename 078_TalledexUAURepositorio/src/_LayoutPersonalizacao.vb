@@ -1010,6 +1010,12 @@ Public MustInherit Class _LayoutPersonalizacao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_lyp_J = Nothing
+            Me._NumProd_lyp_J = Nothing
+            Me._Campo_lyp_J = Nothing
+            Me._Tipo_Lyp_J = Nothing
+            Me._Desc_Lyp_J = Nothing
+            Me._Ordem_lyp_J = Nothing
         End Sub
 
         ''' <summary>

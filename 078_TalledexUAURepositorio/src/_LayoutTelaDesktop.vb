@@ -836,6 +836,12 @@ Public MustInherit Class _LayoutTelaDesktop
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Usuario_ltd_J = Nothing
+			_FormularioPai_ltd_J = Nothing
+			_Formulario_ltd_J = Nothing
+			_Controle_ltd_J = Nothing
+			_Altura_ltd_J = Nothing
+			_Largura_ltd_J = Nothing
 
 		End Sub
 

@@ -705,6 +705,14 @@ Public MustInherit Class _LeadTimeUF
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Num_leaduf_J = Nothing
+		_CodNacaoUF_leaduf_J = Nothing
+		_DescUF_leaduf_J = Nothing
+		_Tipo_leaduf_J = Nothing
+		_QtdeDias_leaduf_J = Nothing
+		_UsuarioAlt_leaduf_J = Nothing
+		_DataAlt_leaduf_J = Nothing
+		_Anexo_leaduf_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

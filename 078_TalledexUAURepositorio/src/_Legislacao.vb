@@ -1456,6 +1456,16 @@ Public MustInherit Class _Legislacao
         
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_Leg_J = Nothing
+            Me._TipoLeg_Leg_J = Nothing
+            Me._Descricao_Leg_J = Nothing
+            Me._Observacao_Leg_J = Nothing
+            Me._Obrigatorio_Leg_J = Nothing
+            Me._UsrAlt_Leg_J = Nothing
+            Me._DataAlt_Leg_J = Nothing
+            Me._AtInat_Leg_J = Nothing
+            Me._NumTipoLeg_Leg_J = Nothing
+            Me._CodCadDoc_Leg_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

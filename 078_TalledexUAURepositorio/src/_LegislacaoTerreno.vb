@@ -1350,6 +1350,14 @@ Public MustInherit Class _LegislacaoTerreno
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodTerr_LegTerr_J = Nothing
+            _CodLeg_LegTerr_J = Nothing
+            _Observacao_LegTerr_J = Nothing
+            _VersaoDoc_LegTerr_J = Nothing
+            _UsrAlt_LegTerr_J = Nothing
+            _DataAlt_LegTerr_J = Nothing
+            _NumReviDoc_LegTerr_J = Nothing
+            _CodCadDoc_LegTerr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As _LegislacaoTerreno.JoinClause, _

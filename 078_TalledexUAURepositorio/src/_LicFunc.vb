@@ -2679,6 +2679,36 @@ Public MustInherit Class _LicFunc
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_LF_J = Nothing
+			_Num_LF_J = Nothing
+			_DataIni_LF_J = Nothing
+			_DataRet_LF_J = Nothing
+			_TipoAcidente_LF_J = Nothing
+			_Observacao_LF_J = Nothing
+			_NumCat_LF_J = Nothing
+			_QtdeDiasAfast_LF_J = Nothing
+			_CodCID_LF_J = Nothing
+			_CRM_LF_J = Nothing
+			_UFCRM_LF_J = Nothing
+			_TipoCesSind_LF_J = Nothing
+			_CnpjCesSind_LF_J = Nothing
+			_InfOnusRemun_LF_J = Nothing
+			_IndEfRetroativo_LF_J = Nothing
+			_InicioEstab_LF_J = Nothing
+			_TerminoEstab_LF_J = Nothing
+			_DataAltMot_LF_J = Nothing
+			_DataAlt_LF_J = Nothing
+			_UsrAlt_LF_J = Nothing
+			_DataAnoAqFer_LF_J = Nothing
+			_NumFer_LF_J = Nothing
+			_NumMot_LF_J = Nothing
+			_OrigemAlteracao_LF_J = Nothing
+			_NumProcesso_LF_J = Nothing
+			_NumCapRhAnt_LF_J = Nothing
+			_NumAnt_LF_J = Nothing
+			_NumMotAnt_LF_J = Nothing
+			_QtdeDiasEmpresa_LF_J = Nothing
+			_ProrrogaLicMaternidade_Lf_J = Nothing
 		End Sub
 		
 		''' <summary>

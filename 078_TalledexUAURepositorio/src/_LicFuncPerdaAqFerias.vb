@@ -1229,6 +1229,13 @@ Public MustInherit Class _LicFuncPerdaAqFerias
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_LfPAqF_J = Nothing
+			_NumLF_LfPAqF_J = Nothing
+			_NumMot_LfPAqF_J = Nothing
+			_DataAnoAq_LfPAqF_J = Nothing
+			_DtBaseFeriasAnt_LfPAqF_J = Nothing
+			_DataCad_LfPAqF_J = Nothing
+			_UsrCad_LfPAqF_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 

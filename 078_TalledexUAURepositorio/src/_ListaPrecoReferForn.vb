@@ -1513,11 +1513,23 @@ Public MustInherit Class _ListaPrecoReferForn
 
         ''' <summary>
         ''' Removes every join condition of this joined table, including any returned earlier
-        ''' through TearOff. The cached _J fields of this wrapper still hold those objects
-        ''' afterwards.
+        ''' through TearOff. The cached _J fields of this wrapper are also set back to
+        ''' Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumLista_lprf_J = Nothing
+            Me._CodForn_lprf_J = Nothing
+            Me._Email_lprf_J = Nothing
+            Me._UsrAlt_lprf_J = Nothing
+            Me._DataAlt_lprf_J = Nothing
+            Me._Status_lprf_J = Nothing
+            Me._ValorMinPedFOB_lprf_J = Nothing
+            Me._ValorMinPedCIF_lprf_J = Nothing
+            Me._DataInicio_lprf_J = Nothing
+            Me._DataTermino_lprf_J = Nothing
+            Me._Contato_lprf_J = Nothing
+            Me._FoneContato_lprf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1112,11 +1112,29 @@ Public MustInherit Class _ListaPrecoReferencia
 
         ''' <summary>
         ''' This clears the shared dictionary, which affects every wrapper of this join. The
-        ''' cached _J fields are not cleared, so properties on this wrapper keep returning the
-        ''' removed conditions.
+        ''' cached _J fields of this wrapper are set back to Nothing, so its properties
+        ''' register new conditions on their next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumLista_lpr_J = Nothing
+            Me._Descricao_lpr_J = Nothing
+            Me._CondPgto_lpr_J = Nothing
+            Me._Status_lpr_J = Nothing
+            Me._DataVal_lpr_J = Nothing
+            Me._DataAlt_lpr_J = Nothing
+            Me._UrsAlt_lpr_J = Nothing
+            Me._Anexos_lpr_J = Nothing
+            Me._Objeto_lpr_J = Nothing
+            Me._Tipo_lpr_J = Nothing
+            Me._UFEntrega_lpr_J = Nothing
+            Me._CodServFrete_lpr_J = Nothing
+            Me._ControlaEst_lpr_J = Nothing
+            Me._AcompEntrega_lpr_J = Nothing
+            Me._RegraDiasPgto_lpr_J = Nothing
+            Me._DiasPagamento_lpr_J = Nothing
+            Me._TextoEmail_lpr_J = Nothing
+            Me._AtualizarPrecoMeta_lpr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -1027,6 +1027,12 @@ Public MustInherit Class _ListaPrecoReferenciaInfoObrigatorias
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumLista_lprio_J = Nothing
+            Me._Campo_lprio_J = Nothing
+            Me._Tabela_lprio_J = Nothing
+            Me._UsrCad_lprio_J = Nothing
+            Me._DataCad_lprio_J = Nothing
+            Me._Descricao_lprio_J = Nothing
         End Sub
 
         ''' <summary>

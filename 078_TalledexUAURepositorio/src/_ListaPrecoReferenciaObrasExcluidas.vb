@@ -870,6 +870,11 @@ MustInherit Public Class _ListaPrecoReferenciaObrasExcluidas
         
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear
+            Me._NumLista_lproe_J = Nothing
+            Me._Empresa_lproe_J = Nothing
+            Me._Obra_lproe_J = Nothing
+            Me._UsrCad_lproe_J = Nothing
+            Me._DataCad_lproe_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -706,6 +706,12 @@ Public MustInherit Class _LocalArmazenamento
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_LocArm_J = Nothing
+            Me._Descricao_LocArm_J = Nothing
+            Me._AtInat_LocArm_J = Nothing
+            Me._Anexos_LocArm_J = Nothing
+            Me._UsrAlt_LocArm_J = Nothing
+            Me._DataAlt_LocArm_J = Nothing
 
         End Sub
 

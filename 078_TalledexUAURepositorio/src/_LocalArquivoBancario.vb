@@ -1238,6 +1238,15 @@ Public MustInherit Class _LocalArquivoBancario
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumLocArqBancario_clab_J = Nothing
+			Me._Descr_clab_J = Nothing
+			Me._TipoArq_clab_J = Nothing
+			Me._NomeArquivo_clab_J = Nothing
+			Me._CaminhoRemessa_clab_J = Nothing
+			Me._CaminhoRetorno_clab_J = Nothing
+			Me._UsrCad_clab_J = Nothing
+			Me._DataCad_clab_J = Nothing
+			Me._UtilizarPadraoBanco_clab_J = Nothing
 		End Sub
 
 		''' <summary>

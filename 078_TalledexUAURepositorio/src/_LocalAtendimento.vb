@@ -785,6 +785,11 @@ Public MustInherit Class _LocalAtendimento
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_Lca_J = Nothing
+            Me._Descr_Lca_J = Nothing
+            Me._DataCad_Lca_J = Nothing
+            Me._AtInat_Lca_J = Nothing
+            Me._UsrCad_Lca_J = Nothing
         End Sub
 
         ''' <summary>

@@ -904,6 +904,12 @@ Public MustInherit Class _LocalAtendimentoFila
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_std_J = Nothing
+            _DataCad_std_J = Nothing
+            _Descr_std_J = Nothing
+            _UsrCad_std_J = Nothing
+            _AtInat_std_J = Nothing
+            _NumLca_std_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause ,ByVal ColumnParameter As UAUADODB.Parameter , Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal ) As Talledex.UAU.DAL.JoinCondition

@@ -921,6 +921,13 @@ Public MustInherit Class _LocalAtendimentoFilaCorretor
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumStd_sfc_J = Nothing
+            _DataCadStd_sfc_J = Nothing
+            _CodPes_sfc_J = Nothing
+            _Ordem_sfc_J = Nothing
+            _Status_sfc_J = Nothing
+            _NumPptAtend_sfc_J = Nothing
+            _HoraIni_sfc_J = Nothing
         End Sub
     
         ''' <summary>

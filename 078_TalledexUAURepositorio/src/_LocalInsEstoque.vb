@@ -1325,6 +1325,15 @@ Public MustInherit Class _LocalInsEstoque
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_LocEst_J = Nothing
+            Me._Obra_LocEst_J = Nothing
+            Me._CodIns_LocEst_J = Nothing
+            Me._CodLocArm_LocEst_J = Nothing
+            Me._NumEst_LocEst_J = Nothing
+            Me._CodUn_LocEst_J = Nothing
+            Me._QtdeEst_LocEst_J = Nothing
+            Me._UsrAlt_LocEst_J = Nothing
+            Me._DataAlt_LocEst_J = Nothing
         End Sub
 
         ''' <summary>

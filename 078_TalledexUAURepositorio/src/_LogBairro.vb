@@ -665,6 +665,9 @@ Inherits SqlClientEntity
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumBrr_logBrr_J = Nothing
+            _NumLogr_logBrr_J = Nothing
+            _CodigoDNE_logBrr_J = Nothing
         End Sub
         ''' <summary>
         ''' With no FromJoinClause the bare column name is used. Otherwise the name is qualified

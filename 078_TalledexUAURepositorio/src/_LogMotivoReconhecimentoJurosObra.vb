@@ -385,6 +385,8 @@ Public MustInherit Class _LogMotivoReconhecimentoJurosObra
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodMotivo_lmr_J = Nothing
+            Me._DescMotivo_lmr_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1146,6 +1146,15 @@ Public MustInherit Class _LogPermissao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_LogPerm_J = Nothing
+			Me._Atrib_LogPerm_J = Nothing
+			Me._UsrCad_LogPerm_J = Nothing
+			Me._DataCad_LogPerm_J = Nothing
+			Me._Empresa_LogPerm_J = Nothing
+			Me._Obra_LogPerm_J = Nothing
+			Me._Prog_LogPerm_J = Nothing
+			Me._UsrPerm_LogPerm_J = Nothing
+			Me._Grupo_LogPerm_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -337,6 +337,9 @@ Public MustInherit Class _LogQtdeLicencasUso
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Num_loglu_J = Nothing
+            _NumLicencaUso_Loglu_J = Nothing
+            _DataCad_Loglu_J = Nothing
 
         End Sub
 

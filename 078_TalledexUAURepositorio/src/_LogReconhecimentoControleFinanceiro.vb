@@ -1041,6 +1041,16 @@ Public MustInherit Class _LogReconhecimentoControleFinanceiro
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_lrcf_J = Nothing
+            Me._EmpresaEs_lrcf_J = Nothing
+            Me._BancoEs_lrcf_J = Nothing
+            Me._ContaEs_lrcf_J = Nothing
+            Me._NumEs_lrcf_J = Nothing
+            Me._EntSaiEs_lrcf_J = Nothing
+            Me._CodMotivo_lrcf_J = Nothing
+            Me._UsrCad_lrcf_J = Nothing
+            Me._DataCad_lrcf_J = Nothing
+            Me._Obs_lrcf_J = Nothing
         End Sub
 
         ''' <summary>

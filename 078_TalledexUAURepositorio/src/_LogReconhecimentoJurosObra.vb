@@ -502,6 +502,11 @@ Public MustInherit Class _LogReconhecimentoJurosObra
 	''' </summary>
 	Protected Sub ClearJoinConditions
 		_joinparameter.JoinConditions.Clear
+		_Num_lrjo_J = Nothing
+		_CodMotivo_lrjo_J = Nothing
+		_NumRjo_lrjo_J = Nothing
+		_UsrCad_lrjo_J = Nothing
+		_DataCad_lrjo_J = Nothing
 	End Sub
 
        Public Overloads Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

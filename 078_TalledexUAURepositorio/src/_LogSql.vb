@@ -989,6 +989,15 @@ Public MustInherit Class _LogSql
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_LogSQL_J = Nothing
+            Me._NumModulo_LogSQL_J = Nothing
+            Me._UsuarioUAU_LogSQL_J = Nothing
+            Me._DataHora_LogSQL_J = Nothing
+            Me._ExecutouSucesso_LogSQL_J = Nothing
+            Me._Assincrono_LogSQL_J = Nothing
+            Me._Duracao_LogSQL_J = Nothing
+            Me._SQL_LogSQL_J = Nothing
+            Me._Origem_LogSQL_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -399,6 +399,8 @@ End Property
 Protected Sub ClearJoinConditions()
 
      			 Me._joinparameter.JoinConditions.Clear()
+     			 Me._Id_luapi_J = Nothing
+     			 Me._Log_luapi_J = Nothing
 
 End Sub
 

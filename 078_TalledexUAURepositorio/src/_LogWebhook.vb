@@ -627,6 +627,14 @@ Partial Public MustInherit Class _LogWebhook
 
 		Protected Sub ClearJoinConditions( )
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_logwk_J = Nothing
+			_Data_logwk_J = Nothing
+			_UrlRequest_logwk_J = Nothing
+			_StatusRequest_logwk_J = Nothing
+			_PayloadBody_logwk_J = Nothing
+			_PayloadResponse_logwk_J = Nothing
+			_CodEvRequest_logwk_J = Nothing
+			_CodWebhook_logwk_J = Nothing
 		End Sub
 
 		Public  Function AddJoinCondition (

@@ -1174,6 +1174,13 @@ End Class
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_logr_J = Nothing
+			Me._Desc_Logr_J = Nothing
+			Me._CEP_Logr_J = Nothing
+			Me._UsrCad_logr_J = Nothing
+			Me._DataCad_logr_J = Nothing
+			Me._AtInat_logr_J = Nothing
+			Me._SiglaCaixa_logr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

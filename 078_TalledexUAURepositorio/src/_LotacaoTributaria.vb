@@ -1886,6 +1886,19 @@ Public MustInherit Class _LotacaoTributaria
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_LotTrib_J = Nothing
+			Me._EmpObr_LotTrib_J = Nothing
+			Me._CodObr_LotTrib_J = Nothing
+			Me._DataInicio_LotTrib_J = Nothing
+			Me._DataTermino_LotTrib_J = Nothing
+			Me._TipoLotacao_LotTrib_J = Nothing
+			Me._Fpas_LotTrib_J = Nothing
+			Me._CodTercs_LotTrib_J = Nothing
+			Me._CodTercsSusp_LotTrib_J = Nothing
+			Me._Contratante_LotTrib_J = Nothing
+			Me._Proprietario_LotTrib_J = Nothing
+			Me._DtAlteracao_LotTrib_J = Nothing
+			Me._UsrAlt_LotTrib_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

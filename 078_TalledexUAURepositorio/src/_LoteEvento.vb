@@ -1364,10 +1364,24 @@ Public MustInherit Class _LoteEvento
 
         ''' <summary>
         ''' Empties this join's conditions. Conditions cached in this wrapper's per-column
-        ''' fields are not cleared and would still be returned.
+        ''' fields are set back to Nothing as well.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumLote_lotEvt_J = Nothing
+            _DtGeracao_lotEvt_J = Nothing
+            _DtEnvio_lotEvt_J = Nothing
+            _DtRecepcao_lotEvt_J = Nothing
+            _VerAplRec_lotEvt_J = Nothing
+            _ProtocoloEnvio_lotEvt_J = Nothing
+            _GrupoEvento_lotEvt_J = Nothing
+            _TempoProcessamento_lotEvt_J = Nothing
+            _StatusEnvio_lotEvt_J = Nothing
+            _StatusProcessamento_lotEvt_J = Nothing
+            _UsrAlt_lotEvt_J = Nothing
+            _CnpjCpfTransmissor_lotEvt_J = Nothing
+            _CodEmp_lotEvt_J = Nothing
+            _XmlRetorno_lotEvt_J = Nothing
         End Sub
 
         ''' <summary>

@@ -959,6 +959,17 @@ Public MustInherit Class _LoteEventoREINF
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumLote_loevtr_J = Nothing
+			_DataGeracao_loevtr_J = Nothing
+			_DataEnvio_loevtr_J = Nothing
+			_DataRecepcao_loevtr_J = Nothing
+			_VerAplRec_loevtr_J = Nothing
+			_ProtocoloEnvio_loevtr_J = Nothing
+			_GrupoEvento_loevtr_J = Nothing
+			_TempoProcessamento_loevtr_J = Nothing
+			_StatusEnvio_loevtr_J = Nothing
+			_StatusProcessamento_loevtr_J = Nothing
+			_UsrCad_loevtr_J = Nothing
 		End Sub
 
 		Public ReadOnly Property NumLote_loevtr() As JoinCondition

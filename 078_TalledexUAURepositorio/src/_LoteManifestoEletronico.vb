@@ -696,6 +696,10 @@ Public MustInherit Class _LoteManifestoEletronico
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumLote_loevtr_J = Nothing
+            _DataGeracao_loevtr_J = Nothing
+            _DataEnvio_loevtr_J = Nothing
+            _DataRecepcao_loevtr_J = Nothing
         End Sub
 
         ''' <summary>

@@ -888,6 +888,15 @@ Public MustInherit Class _Mail
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _To_mail_J = Nothing
+            _From_mail_J = Nothing
+            _Dthrsend_mail_J = Nothing
+            _Dthrread_mail_J = Nothing
+            _Msg_mail_J = Nothing
+            _Stsend_mail_J = Nothing
+            _Stread_mail_J = Nothing
+            _Ass_mail_J = Nothing
+            _Num_mail_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

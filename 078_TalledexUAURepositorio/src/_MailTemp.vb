@@ -704,10 +704,13 @@ Public MustInherit Class _MailTemp
     End Sub
     ''' <summary>
     ''' Removes every condition on this join, including those cached in this wrapper's
-    ''' properties. Those cached objects stay referenced here afterwards.
+    ''' properties, whose fields are also set back to Nothing.
     ''' </summary>
     protected Sub ClearJoinConditions(    )
       Me._joinparameter.JoinConditions.Clear()
+      Me._To_mtmp_J = Nothing
+      Me._From_mtmp_J = Nothing
+      Me._Num_ntmp_J = Nothing
     End Sub
 
     Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) AS JoinCondition

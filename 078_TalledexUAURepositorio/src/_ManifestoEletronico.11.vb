@@ -397,10 +397,77 @@ Partial Public MustInherit Class _ManifestoEletronico
 		End Sub
 
 		Protected Sub ClearJoinConditions()
-			' Only the shared JoinConditions collection is cleared. The cached _..._me_J fields
-			' still point at the removed conditions, and the properties that read them keep
-			' returning those objects.
+			' The shared JoinConditions collection is cleared and the cached _..._me_J fields
+			' are set back to Nothing, so the properties that read them register new ones.
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_me_J = Nothing
+			Me._Num_me_J = Nothing
+			Me._NumMDFe_me_J = Nothing
+			Me._DataEmis_me_J = Nothing
+			Me._DataViagem_me_J = Nothing
+			Me._NumMnf_me_J = Nothing
+			Me._Serie_me_J = Nothing
+			Me._TipoEmitente_me_J = Nothing
+			Me._TipoTransportador_me_J = Nothing
+			Me._UFDescarregamento_me_J = Nothing
+			Me._CodNacaoDescarregamento_me_J = Nothing
+			Me._UFEmitente_me_J = Nothing
+			Me._CodNacaoEmitente_me_J = Nothing
+			Me._NumBrrLogBrr_me_J = Nothing
+			Me._NumLogrLogBrr_me_J = Nothing
+			Me._NumEnd_me_J = Nothing
+			Me._Compl_me_J = Nothing
+			Me._CNPJ_me_J = Nothing
+			Me._TipoPes_me_J = Nothing
+			Me._InscrEst_me_J = Nothing
+			Me._RNTRC_me_J = Nothing
+			Me._CodAgendPorto_me_J = Nothing
+			Me._CodigoInternoVeiculo_me_J = Nothing
+			Me._PlacaVeiculo_me_J = Nothing
+			Me._RenavanVeiculo_me_J = Nothing
+			Me._TaraVeiculo_me_J = Nothing
+			Me._CapacidadeKGVeiculo_me_J = Nothing
+			Me._CapacidadeM3Veiculo_me_J = Nothing
+			Me._TipoCarroceria_me_J = Nothing
+			Me._TipoRodado_me_J = Nothing
+			Me._ProprietarioNaoEhEmitente_me_J = Nothing
+			Me._RNTRCProprietario_me_J = Nothing
+			Me._TipoProprietario_me_J = Nothing
+			Me._CodPesProprietario_me_J = Nothing
+			Me._ChaveMDFe_me_J = Nothing
+			Me._Situacao_me_J = Nothing
+			Me._TotalNFe_me_J = Nothing
+			Me._ValorTotalMDFe_me_J = Nothing
+			Me._CodigoUnidadeMedida_me_J = Nothing
+			Me._PesoTotalCarga_me_J = Nothing
+			Me._InfoAdicionaisFisco_me_J = Nothing
+			Me._InfoAdicionaisContribuinte_me_J = Nothing
+			Me._XML_me_J = Nothing
+			Me._DataCadastro_me_J = Nothing
+			Me._UsrCad_me_J = Nothing
+			Me._IdRegistro_me_J = Nothing
+			Me._CodigoOrgaoRecepcao_me_J = Nothing
+			Me._TipoAmbiente_me_J = Nothing
+			Me._TipoEvento_me_J = Nothing
+			Me._ReciboEntrega_me_J = Nothing
+			Me._ObsMDFe_me_J = Nothing
+			Me._NumLote_me_J = Nothing
+			Me._UFVeiculo_me_J = Nothing
+			Me._CodNacaoVeiculo_me_J = Nothing
+			Me._JustificativaCancelamento_me_J = Nothing
+			Me._ReciboEntregaEvento_me_J = Nothing
+			Me._UFCarregamento_me_J = Nothing
+			Me._CodNacaoCarregamento_me_J = Nothing
+			Me._ProtocoloAutorizacao_me_J = Nothing
+			Me._CategoriaCombVeicular_me_J = Nothing
+			Me._CodigoInternoVeiculoReboque_me_J = Nothing
+			Me._PlacaVeiculoReboque_me_J = Nothing
+			Me._RenavanVeiculoReboque_me_J = Nothing
+			Me._TaraVeiculoReboque_me_J = Nothing
+			Me._CapacidadeKGVeiculoReboque_me_J = Nothing
+			Me._CapacidadeM3VeiculoReboque_me_J = Nothing
+			Me._UFVeiculoReboque_me_J = Nothing
+			Me._TipoCarroceriaReboque_me_J = Nothing
 		End Sub
 
 		''' <summary>
@@ -442,8 +509,8 @@ Partial Public MustInherit Class _ManifestoEletronico
 		Public ReadOnly Property Empresa_me As JoinCondition
 			Get
 				' The field is filled on the first read and kept afterwards. Later reads return
-				' that same JoinCondition without asking TearOff again, even after
-				' ClearJoinConditions.
+				' that same JoinCondition without asking TearOff again, until
+				' ClearJoinConditions sets the field back to Nothing.
 				If _Empresa_me_J Is Nothing Then
 					_Empresa_me_J = TearOff.Empresa_me
 				End If

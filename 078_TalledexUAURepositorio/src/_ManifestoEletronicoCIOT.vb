@@ -1094,6 +1094,12 @@ Public MustInherit Class _ManifestoEletronicoCIOT
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_meciot_J = Nothing
+            _EmpresaMe_meciot_J = Nothing
+            _NumMe_meciot_J = Nothing
+            _CodigoCIOT_meciot_J = Nothing
+            _TipoDocumento_meciot_J = Nothing
+            _Documento_meciot_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -946,6 +946,10 @@ Public Class JoinClause
     Protected Sub ClearJoinConditions()
 
         Me._joinparameter.JoinConditions.Clear()
+        Me._Num_mec_J = Nothing
+        Me._EmpresaMe_mec_J = Nothing
+        Me._NumMe_mec_J = Nothing
+        Me._NumCid_mec_J = Nothing
 
     End Sub
 

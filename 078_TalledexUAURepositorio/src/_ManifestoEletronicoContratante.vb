@@ -741,6 +741,10 @@ Public MustInherit Class _ManifestoEletronicoContratante
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_mec_J = Nothing
+            Me._EmpresaMe_mec_J = Nothing
+            Me._NumMe_mec_J = Nothing
+            Me._CodPesContratante_mec_J = Nothing
         End Sub
 
         ' Methods for create dynamic conditions

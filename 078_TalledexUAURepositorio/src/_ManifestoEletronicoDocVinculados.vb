@@ -652,6 +652,10 @@ Public MustInherit Class _ManifestoEletronicoDocVinculados
 	
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_medv_J = Nothing
+            _NumMemd_medv_J = Nothing
+            _EmpresaNF_medv_J = Nothing
+            _NumNF_medv_J = Nothing
         End Sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

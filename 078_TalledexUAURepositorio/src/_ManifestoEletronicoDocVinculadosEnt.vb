@@ -701,6 +701,10 @@ Public MustInherit Class _ManifestoEletronicoDocVinculadosEnt
 
            Protected Sub ClearJoinConditions()
                _joinparameter.JoinConditions.Clear()
+               _Num_medve_J = Nothing
+               _NumMemd_medve_J = Nothing
+               _EmpresaNfe_medve_J = Nothing
+               _NumNfe_medve_J = Nothing
            End Sub
 
            ''' <summary>

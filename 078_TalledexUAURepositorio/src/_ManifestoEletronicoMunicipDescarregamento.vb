@@ -910,6 +910,10 @@ Public MustInherit Class _ManifestoEletronicoMunicipDescarregamento
 
         Protected Sub ClearJoinConditions()
             Me._JoinParameter.JoinConditions.Clear()
+            Me._Num_memd_J = Nothing
+            Me._EmpresaMe_memd_J = Nothing
+            Me._NumMe_memd_J = Nothing
+            Me._NumCid_memd_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

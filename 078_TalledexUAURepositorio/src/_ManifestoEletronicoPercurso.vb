@@ -820,6 +820,11 @@ Public MustInherit Class _ManifestoEletronicoPercurso
 		Protected Sub ClearJoinConditions()
 
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_mep_J = Nothing
+			Me._EmpresaMe_mep_J = Nothing
+			Me._NumMe_mep_J = Nothing
+			Me._CodNacao_mep_J = Nothing
+			Me._UF_mep_J = Nothing
 
 		End Sub
 

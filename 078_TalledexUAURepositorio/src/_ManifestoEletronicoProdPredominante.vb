@@ -657,6 +657,12 @@ Public MustInherit Class _ManifestoEletronicoProdPredominante
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpresaMe_mepp_J = Nothing
+			Me._NumMe_mepp_J = Nothing
+			Me._NumNF_mepp_J = Nothing
+			Me._TipoNF_mepp_J = Nothing
+			Me._NumItem_mepp_J = Nothing
+			Me._TpCarga_mepp_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause as _ManifestoEletronicoProdPredominante.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand=WhereParameter.Operand.Equal) As JoinCondition

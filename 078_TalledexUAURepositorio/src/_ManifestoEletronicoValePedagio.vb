@@ -1250,6 +1250,15 @@ Public MustInherit Class _ManifestoEletronicoValePedagio
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_mevp_J = Nothing
+            _EmpresaMe_mevp_J = Nothing
+            _NumMe_mevp_J = Nothing
+            _CNPJForn_mevp_J = Nothing
+            _TipoDocPagador_mevp_J = Nothing
+            _DocumentoPagador_mevp_J = Nothing
+            _NumeroComprovante_mevp_J = Nothing
+            _TipoValePedagio_mevp_J = Nothing
+            _ValorValePedagio_mevp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

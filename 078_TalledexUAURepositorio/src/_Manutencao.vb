@@ -1721,6 +1721,21 @@ Partial Public MustInherit Class _Manutencao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_Mnt_J = Nothing
+            Me._NumPat_Mnt_J = Nothing
+            Me._Empresa_Mnt_J = Nothing
+            Me._Obra_Mnt_J = Nothing
+            Me._CodLoc_Mnt_J = Nothing
+            Me._UsrAprov_Mnt_J = Nothing
+            Me._DataAprov_mnt_J = Nothing
+            Me._UsrReceb_Mnt_J = Nothing
+            Me._DataReceb_Mnt_J = Nothing
+            Me._ObsReceb_Mnt_J = Nothing
+            Me._UsrCad_Mnt_J = Nothing
+            Me._DataCad_Mnt_J = Nothing
+            Me._Status_Mnt_J = Nothing
+            Me._Obs_Mnt_J = Nothing
+            Me._Tipo_mnt_J = Nothing
         End Sub
 
         ''' <summary>

@@ -3035,6 +3035,29 @@ Private _clause as AggregateClause
         ''' </summary>
         protected sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_mce_J = Nothing
+            _NumMapa_mce_J = Nothing
+            _CnsCartorio_mce_J = Nothing
+            _NumMatriculaImob_mce_J = Nothing
+            _CodUso_mce_J = Nothing
+            _TipoImplantacao_mce_J = Nothing
+            _RegistroIncorporacao_mce_J = Nothing
+            _AverbacaoRegistro_mce_J = Nothing
+            _DataRegistro_mce_J = Nothing
+            _UrlLocalizacao_mce_J = Nothing
+            _UrlSiteEmpreendimento_mce_J = Nothing
+            _DescEmpreendimento_mce_J = Nothing
+            _PatrimonioAfetacao_mce_J = Nothing
+            _Averbacao_mce_J = Nothing
+            _DataConstPatAfetacao_mce_J = Nothing
+            _EmpresaPcb_mce_J = Nothing
+            _NumPcb_mce_J = Nothing
+            _Username_mce_J = Nothing
+            _Password_mce_J = Nothing
+            _DomicilioDifJustificativa_mce_J = Nothing
+            _Ambiente_mce_J = Nothing
+            _TotalQuadraTorre_mce_J = Nothing
+            _CodigoCedente_mce_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1210,10 +1210,17 @@ Public Class JoinClause
 
 	''' <summary>
 	''' This empties every condition on the shared JoinParameter. The _J caches in this clause
-	''' are not cleared and can still point to removed conditions.
+	''' are set back to Nothing as well.
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Num_mcee_J = Nothing
+		Me._NumConfigEmp_mcee_J = Nothing
+		Me._NumLogradouro_mcee_J = Nothing
+		Me._NumBairro_mcee_J = Nothing
+		Me._NumCidade_mcee_J = Nothing
+		Me._NumeroEnd_mcee_J = Nothing
+		Me._Complemento_mcee_J = Nothing
 	End Sub
 
 	Public ReadOnly Property Num_mcee() As Talledex.UAU.DAL.JoinCondition 

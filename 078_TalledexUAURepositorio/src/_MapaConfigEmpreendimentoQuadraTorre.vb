@@ -899,6 +899,19 @@ Public MustInherit Class _MapaConfigEmpreendimentoQuadraTorre
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_mceqt_J = Nothing
+			_NumConfigEmpreendimento_mceqt_J = Nothing
+			_CodUso_mceqt_J = Nothing
+			_Identificador_mceqt_J = Nothing
+			_DtHabitesePrevista_mceqt_J = Nothing
+			_DtHabitesePrevistaPrazo_mceqt_J = Nothing
+			_DtHabiteseReal_mceqt_J = Nothing
+			_DtLancamento_mceqt_J = Nothing
+			_PercentEvolucaoObra_mceqt_J = Nothing
+			_TotalUnidades_mceqt_J = Nothing
+			_TotalPavimentos_mceqt_J = Nothing
+			_DataBaseEvolucaoObra_mceqt_J = Nothing
+			_DetalharEvolucaoObra_mceqt_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1630,6 +1630,16 @@ Public MustInherit Class _MapaDemonstrativoParte
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodigoDem_mdemp_J = Nothing
+            Me._Parte_mdemp_J = Nothing
+            Me._NumMppr_mdemp_J = Nothing
+            Me._CapLancContabil_mdemp_J = Nothing
+            Me._CapEstornoCusto_mdemp_J = Nothing
+            Me._JurosSobFinanciamento_mdemp_J = Nothing
+            Me._TipoDemonstrativo_mdemp_J = Nothing
+            Me._TipoLancamento_mdemp_J = Nothing
+            Me._GerarOrcamento_mdemp_J = Nothing
+            Me._DescrOrcamento_mdemp_J = Nothing
         End Sub
 
         ' Obter uma Instância do Join Condition

@@ -974,6 +974,12 @@ Public MustInherit Class _MapaObra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_mpobr_J = Nothing
+            _Obra_mpobr_J = Nothing
+            _NumMpj_mpobr_J = Nothing
+            _Tipo_mpobr_J = Nothing
+            _DataCad_mpobr_J = Nothing
+            _UsrCad_mpobr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

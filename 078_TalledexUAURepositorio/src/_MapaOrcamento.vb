@@ -1304,10 +1304,22 @@ Public MustInherit Class _MapaOrcamento
         End Sub
         ''' <summary>
         ''' Clearing removes every condition of this join, including those returned earlier by
-        ''' the column properties. The cached _J fields still point at the removed objects.
+        ''' the column properties. The cached _J fields are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumMpj_mpoc_J = Nothing
+            _Num_mpoc_J = Nothing
+            _MesReferencia_mpoc_J = Nothing
+            _ValCusto_mpoc_J = Nothing
+            _DescrCusto_mpoc_J = Nothing
+            _DataCad_mpoc_J = Nothing
+            _UsrCad_mpoc_J = Nothing
+            _Terreno_mpoc_J = Nothing
+            _ValJusto_mpoc_J = Nothing
+            _Permuta_mpoc_J = Nothing
+            _CapPermuta_mpoc_J = Nothing
+            _Origem_mpoc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -1332,7 +1344,7 @@ Public MustInherit Class _MapaOrcamento
 
         ''' <summary>
         ''' The first read fetches the condition through TearOff and keeps it for the life of
-        ''' this JoinClause instance.
+        ''' this JoinClause instance, or until ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property NumMpj_mpoc() As JoinCondition
             Get

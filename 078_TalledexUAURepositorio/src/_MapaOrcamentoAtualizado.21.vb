@@ -131,12 +131,125 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
         End Sub
 
         ''' <summary>
-        ''' Clears only the JoinParameter's condition collection. The cached fields behind the
-        ''' column properties are left set, so those properties keep returning their earlier
-        ''' objects after this call.
+        ''' Clears the JoinParameter's condition collection and sets the cached fields behind
+        ''' the column properties back to Nothing.
         ''' </summary>
         protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumMpprj_moa_J = Nothing
+            Me._DataSaldo_moa_J = Nothing
+            Me._UsrCad_moa_J = Nothing
+            Me._DataCad_moa_J = Nothing
+            Me._PorcCorrecao_moa_J = Nothing
+            Me._ValCustoOrcado_moa_J = Nothing
+            Me._ValCustoIncorrido_moa_J = Nothing
+            Me._ValCustoOrcadoAjuste_moa_J = Nothing
+            Me._ValCustoOrcadoAtualizado_moa_J = Nothing
+            Me._PorcObraComplet_moa_J = Nothing
+            Me._ValSaldoImovConst_moa_J = Nothing
+            Me._ValConstComisMes_moa_J = Nothing
+            Me._ValSaldoComis_moa_J = Nothing
+            Me._PorcCustoImovelVend_moa_J = Nothing
+            Me._ValPermutaTer_moa_J = Nothing
+            Me._ValPermutaBaixa_moa_J = Nothing
+            Me._ValSaldoIniComis_moa_J = Nothing
+            Me._ValCustoIncorridoAcum_moa_J = Nothing
+            Me._AvpAteHabite_moa_J = Nothing
+            Me._AvpTipoDesc_moa_J = Nothing
+            Me._ValAvpTaxaDesc_moa_J = Nothing
+            Me._ValTotClienteResolucao_moa_J = Nothing
+            Me._ValTotFimCliente_moa_J = Nothing
+            Me._ValTotFimAdiantCli_moa_J = Nothing
+            Me._PorcBaseIRPJ_moa_J = Nothing
+            Me._PorcBaseCSLL_moa_J = Nothing
+            Me._PorcAliqIRPJ_moa_J = Nothing
+            Me._ValIrpjImpDif_moa_J = Nothing
+            Me._PorcAliqCSLL_moa_J = Nothing
+            Me._ValCSLLImpDif_moa_J = Nothing
+            Me._PorcAliqPIS_moa_J = Nothing
+            Me._ValPISImpDif_moa_J = Nothing
+            Me._PorcAliqCOFINS_moa_J = Nothing
+            Me._ValCOFINSImpDif_moa_J = Nothing
+            Me._ValTotRecContrAcumulada_moa_J = Nothing
+            Me._ValLimiteAdicIRPJ_moa_J = Nothing
+            Me._PorcAliqAdicIRPJ_moa_J = Nothing
+            Me._ValAdicIrpjImpDif_moa_J = Nothing
+            Me._ValTotRecContrMes_moa_J = Nothing
+            Me._ValTotFimClienteMes_moa_J = Nothing
+            Me._ValTotRecContrMesDistrato_moa_J = Nothing
+            Me._ValIrpjResultadoDif_moa_J = Nothing
+            Me._ValCSLLResultadoDif_moa_J = Nothing
+            Me._ValPISResultadoDif_moa_J = Nothing
+            Me._ValCOFINSResultadoDif_moa_J = Nothing
+            Me._CalculaRETposHabitese_moa_J = Nothing
+            Me._CalculoAVPpeloPOC_moa_J = Nothing
+            Me._PorcProvManutencao_moa_J = Nothing
+            Me._ValTotClienteResolucaoLongo_moa_J = Nothing
+            Me._ValTotCustoIncorridoJurosFinanciamento_moa_J = Nothing
+            Me._ValTotCustoIncorridoJurosFinanciamentoAcumulado_moa_J = Nothing
+            Me._ValTotRecContrPeriodoPrincipal_moa_J = Nothing
+            Me._ValTotRecContrPeriodoJuros_moa_J = Nothing
+            Me._ValTotRecContrPeriodoCorrecao_moa_J = Nothing
+            Me._ValProvManutAcumulado_moa_J = Nothing
+            Me._ValProvMntApropriadaAcumulado_moa_J = Nothing
+            Me._ConsiderarPermutaBaseImposto_moa_J = Nothing
+            Me._PorcCIV_moa_J = Nothing
+            Me._AjusteRecebimento_moa_J = Nothing
+            Me._TipoDataDeposito_moa_J = Nothing
+            Me._UtilizarConfigRETVenda_moa_J = Nothing
+            Me._ValTotRecebeMes_moa_J = Nothing
+            Me._ValIrpjImpCorrente_moa_J = Nothing
+            Me._ValCSLLImpCorrente_moa_J = Nothing
+            Me._ValPISImpCorrente_moa_J = Nothing
+            Me._ValCOFINSImpCorrente_moa_J = Nothing
+            Me._ValTotRecContrPeriodoTaxaBoleto_moa_J = Nothing
+            Me._ValTotRecContrPeriodoAcrescimo_moa_J = Nothing
+            Me._ValTotRecContrPeriodoDescontoCusta_moa_J = Nothing
+            Me._ValTotRecContrPeriodoJurosAtraso_moa_J = Nothing
+            Me._ValTotRecContrPeriodoMulta_moa_J = Nothing
+            Me._ValTotRecContrPeriodoCorrecaoAtraso_moa_J = Nothing
+            Me._ValTotRecContrPeriodoDesconto_moa_J = Nothing
+            Me._ValTotRecContrPeriodoDescontoCondicional_moa_J = Nothing
+            Me._TipoRegraCurtoLongoPrazo_moa_J = Nothing
+            Me._ValorCurtoPrazoAcumulado_moa_J = Nothing
+            Me._ValorLongoPrazoAcumulado_moa_J = Nothing
+            Me._Status_moa_J = Nothing
+            Me._ConsiderarCurvaDeObra_moa_J = Nothing
+            Me._ValTotiniReceitaContrato_moa_J = Nothing
+            Me._ValTotSaldoIniRecCorrMes_moa_J = Nothing
+            Me._ValTotRecebeAcum_moa_J = Nothing
+            Me._ValTotAjusteRecebimento_moa_J = Nothing
+            Me._ValIRPJCurtoPrazo_moa_J = Nothing
+            Me._ValPISCurtoPrazo_moa_J = Nothing
+            Me._ValCOFINSCurtoPrazo_moa_J = Nothing
+            Me._ValCSLLCurtoPrazo_moa_J = Nothing
+            Me._ValIRPJLongoPrazo_moa_J = Nothing
+            Me._ValPISLongoPrazo_moa_J = Nothing
+            Me._ValCOFINSLongoPrazo_moa_J = Nothing
+            Me._ValCSLLLongoPrazo_moa_J = Nothing
+            Me._ValIRPJAdiantamentoCli_moa_J = Nothing
+            Me._ValPISAdiantamentoCli_moa_J = Nothing
+            Me._ValCOFINSAdiantamentoCli_moa_J = Nothing
+            Me._ValCSLLAdiantamentoCli_moa_J = Nothing
+            Me._ValIRPJDiferidoCurtoPrazo_moa_J = Nothing
+            Me._ValPISDiferidoCurtoPrazo_moa_J = Nothing
+            Me._ValCOFINSDiferidoCurtoPrazo_moa_J = Nothing
+            Me._ValCSLLDiferidoCurtoPrazo_moa_J = Nothing
+            Me._ValIRPJDiferidoLongoPrazo_moa_J = Nothing
+            Me._ValPISDiferidoLongoPrazo_moa_J = Nothing
+            Me._ValCOFINSDiferidoLongoPrazo_moa_J = Nothing
+            Me._ValCSLLDiferidoLongoPrazo_moa_J = Nothing
+            Me._ValIRPJDiferidoAdiantamentoCli_moa_J = Nothing
+            Me._ValPISDiferidoAdiantamentoCli_moa_J = Nothing
+            Me._ValCOFINSDiferidoAdiantamentoCli_moa_J = Nothing
+            Me._ValCSLLDiferidoAdiantamentoCli_moa_J = Nothing
+            Me._ValAdicIRPJCurtoPrazo_moa_J = Nothing
+            Me._ValAdicIRPJLongoPrazo_moa_J = Nothing
+            Me._ValEstornoRecebAcumDistrato_moa_J = Nothing
+            Me._PorcBaseIRPJExcedente_moa_J = Nothing
+            Me._PorcBaseCSLLExcedente_moa_J = Nothing
+            Me._ValLimiteMajoracao_moa_J = Nothing
+            Me._PorcMajoracao_moa_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
@@ -165,7 +278,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
 
         ''' <summary>
         ''' The first read fetches the condition from TearOff and caches it, and later reads
-        ''' return that same object. ClearJoinConditions does not reset the cache. Every column
+        ''' return that same object. ClearJoinConditions resets the cache. Every column
         ''' property below follows this pattern.
         ''' </summary>
         Public ReadOnly Property NumMpprj_moa() As Talledex.UAU.DAL.JoinCondition

@@ -136,11 +136,55 @@ Partial Public MustInherit Class _MapaProjeto
 		End Sub
 
 		''' <summary>
-		''' Only the condition dictionary is emptied. The cached fields behind the column properties
-		''' below are not reset, so they still return the objects they held before the clear.
+		''' The condition dictionary is emptied and the cached fields behind the column properties
+		''' below are set back to Nothing, so the next read registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_mpprj_J = Nothing
+			Me._Empresa_mpprj_J = Nothing
+			Me._Descr_mpprj_J = Nothing
+			Me._DataCad_mpprj_J = Nothing
+			Me._UsrCad_mpprj_J = Nothing
+			Me._Anexos_mpprj_J = Nothing
+			Me._CorrigirCustoOrcado_mpprj_J = Nothing
+			Me._CodIdx_mpprj_J = Nothing
+			Me._RetroagirIdx_mpprj_J = Nothing
+			Me._PorcProvManutencao_mpprj_J = Nothing
+			Me._PorcBaseIRPJ_mpprj_J = Nothing
+			Me._PorcBaseCSLL_mpprj_J = Nothing
+			Me._PorcAliqIRPJ_mpprj_J = Nothing
+			Me._PorcAliqCSLL_mpprj_J = Nothing
+			Me._PorcAliqPIS_mpprj_J = Nothing
+			Me._PorcAliqCOFINS_mpprj_J = Nothing
+			Me._ValLimiteAdicIRPJ_mpprj_J = Nothing
+			Me._PorcAliqAdicIRPJ_mpprj_J = Nothing
+			Me._ObraFiscal_mpprj_J = Nothing
+			Me._CalculoAVPpeloPOC_mpprj_J = Nothing
+			Me._UsarControleFinanceiro_mpprj_J = Nothing
+			Me._TerrenoNaDataDeLancamento_mpprj_J = Nothing
+			Me._TipoProvisaoMntCustoIncorrido_mpprj_J = Nothing
+			Me._ProcessoNaoProvisionadoPelaDataPgto_mpprj_J = Nothing
+			Me._DataDeposito_mpprj_J = Nothing
+			Me._TerrenoNoCalculoManutencao_mpprj_J = Nothing
+			Me._ConsiderarCapDescAcres_mpprj_J = Nothing
+			Me._ConsiderarPermutaBaseImposto_mpprj_J = Nothing
+			Me._UtilizarConfigRETVenda_mpprj_J = Nothing
+			Me._NumRet_mpprj_J = Nothing
+			Me._NaoConsiderarUnidadeFracaoIdealZerada_mpprj_J = Nothing
+			Me._AvpAteHabite_mpprj_J = Nothing
+			Me._AvpTipoDesc_mpprj_J = Nothing
+			Me._ValAvpTaxaDesc_mpprj_J = Nothing
+			Me._ConsiderarConfigReceitaApuracao_mpprj_J = Nothing
+			Me._TipoReconhecimentoReceita_mpprj_J = Nothing
+			Me._TipoRegraCurtoLongoPrazo_mpprj_J = Nothing
+			Me._UsaObraFiscalProcessoPgto_mpprj_J = Nothing
+			Me._ManterVendaDistratada_mpprj_J = Nothing
+			Me._ConsiderarCurvaDeObra_mpprj_J = Nothing
+			Me._AjustarOrcamentoPOC_mpprj_J = Nothing
+			Me._DescrAjusteOrcamentoPOC_mpprj_J = Nothing
+			Me._ValLimiteMajoracao_mpprj_J = Nothing
+			Me._PorcMajoracao_mpprj_J = Nothing
 		End Sub
 
 		''' <summary>
@@ -191,7 +235,7 @@ Partial Public MustInherit Class _MapaProjeto
 		Public ReadOnly Property Num_mpprj() As JoinCondition
 			Get
 				' A Nothing check is used as the "not loaded yet" marker, so the tear-off is
-				' called once per clause for this column.
+				' called once for this column until ClearJoinConditions resets the field.
 				If Me._Num_mpprj_J Is Nothing Then
 					Me._Num_mpprj_J = TearOff.Num_mpprj
 				End If

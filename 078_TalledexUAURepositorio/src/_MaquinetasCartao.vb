@@ -1218,12 +1218,19 @@ Public MustInherit Class _MaquinetasCartao
         Private _DataCad_mac_J As JoinCondition = Nothing
 
         ''' <summary>
-        ''' This empties the stored conditions but not the cached _J fields. Properties already
-        ''' read on this JoinClause keep returning their old conditions.
+        ''' This empties the stored conditions and sets the cached _J fields back to Nothing.
+        ''' Properties read on this JoinClause afterwards register new conditions.
         ''' </summary>
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_mac_J = Nothing
+            Me._NumAdq_mac_J = Nothing
+            Me._CodMaqAdq_mac_J = Nothing
+            Me._Valor_mac_J = Nothing
+            Me._Alugada_mac_J = Nothing
+            Me._UsrCad_mac_J = Nothing
+            Me._DataCad_mac_J = Nothing
 
         End Sub
 

@@ -843,6 +843,11 @@ Public MustInherit Class _MarcaInsumo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_Mar_J = Nothing
+            Me._Descricao_Mar_J = Nothing
+            Me._UsrAlt_Mar_J = Nothing
+            Me._DataAlt_Mar_J = Nothing
+            Me._Anexos_Mar_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -764,6 +764,9 @@ Public MustInherit Class _MarcaModelo
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_marc_J = Nothing
+			_Desc_marc_J = Nothing
+			_Anexos_marc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -914,6 +914,12 @@ Public MustInherit Class _MascaraGeralEmpresa
 		#Region "JoinConditions Code"
 		Protected Overloads Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_mge_J = Nothing
+			Me._Ano_mge_J = Nothing
+			Me._NumMsc_mge_J = Nothing
+			Me._UsrCad_mge_J = Nothing
+			Me._DataCad_mge_J = Nothing
+			Me._Anexos_mge_J = Nothing
 		End Sub
 
 		#End Region

@@ -742,6 +742,17 @@ Public MustInherit Class _MascaraPlcEmp
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_msc_J = Nothing
+			Me._Ano_msc_J = Nothing
+			Me._Mascara_msc_J = Nothing
+			Me._GrupoCliente_msc_J = Nothing
+			Me._GrupoFornecedor_msc_J = Nothing
+			Me._UsrCad_msc_J = Nothing
+			Me._DataCad_msc_J = Nothing
+			Me._TipoReferencial_msc_J = Nothing
+			Me._Descr_msc_J = Nothing
+			Me._MostrarContaReduzida_msc_J = Nothing
+			Me._NivelContaSPED_msc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

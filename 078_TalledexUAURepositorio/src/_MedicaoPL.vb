@@ -975,10 +975,21 @@ Public MustInherit Class _MedicaoPL
 
 			''' <summary>
 			''' Removes every condition of this join, including those created by the tear-off
-			''' properties. The cached _J fields are not cleared.
+			''' properties. The cached _J fields are set back to Nothing too.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_medpl_J = Nothing
+			_Obra_medpl_J = Nothing
+			_CodCont_medpl_J = Nothing
+			_NumMed_medpl_J = Nothing
+			_Ins_medpl_J = Nothing
+			_Serv_medpl_J = Nothing
+			_Item_medpl_J = Nothing
+			_Produto_medpl_J = Nothing
+			_Contrato_medpl_J = Nothing
+			_Mes_medpl_J = Nothing
+			_Valor_medpl_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(ByVal FromJoinClause As _MedicaoPL.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2183,11 +2183,32 @@ Public MustInherit Class _Medicoes
 		End Sub
 
 		''' <summary>
-		''' Empties the dictionary only. The cached properties of this JoinClause still hold the
-		''' conditions they returned before.
+		''' Empties the dictionary and sets the cached fields of this JoinClause back to
+		''' Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_med_J = Nothing
+			_Contrato_med_J = Nothing
+			_Cod_med_J = Nothing
+			_Acres_med_J = Nothing
+			_Desc_med_J = Nothing
+			_Valor_med_J = Nothing
+			_DtCriacao_med_J = Nothing
+			_Quem_med_J = Nothing
+			_Obs_med_J = Nothing
+			_Status_med_J = Nothing
+			_UsrAprov_med_J = Nothing
+			_DataAprov_med_J = Nothing
+			_Ultima_med_J = Nothing
+			_Anexos_med_J = Nothing
+			_ValorExcedente_med_J = Nothing
+			_DescVinc_med_J = Nothing
+			_DataReajuste_med_J = Nothing
+			_CalcAprov_med_J = Nothing
+			_CodPes_med_J = Nothing
+			_NumCid_med_J = Nothing
+			_CodServicoNFSe_med_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1154,6 +1154,14 @@ Public MustInherit Class _MedicoesPagamentos
 
    		Protected Sub ClearJoinConditions( )
    			_joinparameter.JoinConditions.Clear      
+   			_Empresa_medpag_J = Nothing
+   			_CodCont_medpag_J = Nothing
+   			_NumMed_medpag_J = Nothing
+   			_NumParc_medpag_J = Nothing
+   			_DataPag_medpag_J = Nothing
+   			_PorcParc_medpag_J = Nothing
+   			_ValorParc_medpag_J = Nothing
+   			_ValorMedido_medpag_J = Nothing
    		End Sub
 
    		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

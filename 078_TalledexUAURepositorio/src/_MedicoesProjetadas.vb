@@ -914,6 +914,12 @@ Public MustInherit Class _MedicoesProjetadas
 
 		Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_medproj_J = Nothing
+		Me._CodCont_medproj_J = Nothing
+		Me._Num_medproj_J = Nothing
+		Me._DataMed_medproj_J = Nothing
+		Me._UsrCad_medproj_J = Nothing
+		Me._DataCad_medproj_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition( FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

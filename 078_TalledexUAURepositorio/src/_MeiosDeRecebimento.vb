@@ -755,6 +755,9 @@ Public MustInherit Class _MeiosDeRecebimento
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Mdr_J = Nothing
+            _Descricao_Mdr_J = Nothing
+            _AtInat_Mdr_J = Nothing
         End Sub
 			
 

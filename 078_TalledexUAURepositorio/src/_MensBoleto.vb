@@ -631,11 +631,18 @@ Public MustInherit Class _MensBoleto
 	End Sub
 
 	''' <summary>
-	''' Only the JoinParameter's condition list is cleared; the per-column fields cached in this
-	''' JoinClause keep their references.
+	''' The JoinParameter's condition list is cleared, and the per-column fields cached in this
+	''' JoinClause are set back to Nothing.
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_mbl_J = Nothing
+		Me._Banco_mbl_J = Nothing
+		Me._Mensagem_mbl_J = Nothing
+		Me._ComPerson_mbl_J = Nothing
+		Me._NumMens_mbl_J = Nothing
+		Me._Padrao_mbl_J = Nothing
+		Me._Tipo_mbl_J = Nothing
 	End Sub
 
 	''' <summary>

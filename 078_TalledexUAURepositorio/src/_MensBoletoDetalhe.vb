@@ -1230,10 +1230,17 @@ Public MustInherit Class _MensBoletoDetalhe
 
 		''' <summary>
 		''' Removes every condition on this join, including any created through the column
-		''' properties. Their cached _J references stay set, though.
+		''' properties. Their cached _J references are set back to Nothing too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_mbd_J = Nothing
+			Me._Banco_mbd_J = Nothing
+			Me._TipoMbl_mbd_J = Nothing
+			Me._NumMensMbl_mbd_J = Nothing
+			Me._Num_mbd_J = Nothing
+			Me._Mensagem_mbd_J = Nothing
+			Me._CampoValor_mbd_J = Nothing
 		End Sub
 
 		''' <summary>

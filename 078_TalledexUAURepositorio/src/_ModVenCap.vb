@@ -860,6 +860,10 @@ Public MustInherit Class _ModVenCap
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()		
+			_NumMven_mvc_J = Nothing
+			_TipoCap_mvc_J = Nothing
+			_TipoParcelamento_mvc_J = Nothing
+			_Cap_mvc_J = Nothing
 		End Sub
 
 		''' <summary>

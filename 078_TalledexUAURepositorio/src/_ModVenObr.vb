@@ -1045,6 +1045,13 @@ Public MustInherit Class _ModVenObr
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumMven_MvObr_J = Nothing
+            Me._Empresa_MvObr_J = Nothing
+            Me._Obra_MvObr_J = Nothing
+            Me._UsrCad_MvObr_J = Nothing
+            Me._DataCad_MvObr_J = Nothing
+            Me._Obs_MvObr_J = Nothing
+            Me._Tipo_MvObr_J = Nothing
         End Sub
 
         Public ReadOnly Property TearOff As TearOffJoinParameter

@@ -116,6 +116,47 @@ Partial Public MustInherit Class _ModVenParcela
             ' built on the same JoinParameter. It removes conditions created through every one of
             ' those paths.
             _joinparameter.JoinConditions.Clear()
+            _NumMven_MvPar_J = Nothing
+            _Num_MvPar_J = Nothing
+            _TipoPar_MvPar_J = Nothing
+            _Qtde_MvPar_J = Nothing
+            _Reajuste_MvPar_J = Nothing
+            _PlanoIdx_MvPar_J = Nothing
+            _Juros_MvPar_J = Nothing
+            _Amortizacao_MvPar_J = Nothing
+            _PossuiCorrecao_MvPar_J = Nothing
+            _Frequencia_MvPar_J = Nothing
+            _PorcParc_MvPar_J = Nothing
+            _DtJurosComJuros_MvPar_J = Nothing
+            _DataIniParc_MvPar_J = Nothing
+            _BuscaDtContrParc_MvPar_J = Nothing
+            _DataIniReaj_MvPar_J = Nothing
+            _BuscaDtContrReaj_MvPar_J = Nothing
+            _TipoValor_MvPar_J = Nothing
+            _QtdeParcelaCalculado_MvPar_J = Nothing
+            _DataIniJuros_MvPar_J = Nothing
+            _BuscaDtContrJuros_MvPar_J = Nothing
+            _PorcSegJuros_MvPar_J = Nothing
+            _DataSegJuros_MvPar_J = Nothing
+            _CarenciaAtraso_mvpar_J = Nothing
+            _CarenciaAtrasoCorrecao_mvpar_J = Nothing
+            _CobrarJurosProRata_mvpar_J = Nothing
+            _QtdDifMesesDtContrReaj_MvPar_J = Nothing
+            _QtdDifMesesDtContrJuros_MvPar_J = Nothing
+            _QtdDifMesesDtContrParc_MvPar_J = Nothing
+            _CobrarJurosProRataPrimeiroMes_MvPar_J = Nothing
+            _Competencia_MvPar_J = Nothing
+            _TipoParcContrato_MvPar_J = Nothing
+            _NumCtp_MvPar_J = Nothing
+            _OrigemCusta_MvPar_J = Nothing
+            _CobrarMulta_MvPar_J = Nothing
+            _CobrarJurosAtr_MvPar_J = Nothing
+            _CobrarTxAdm_MvPar_J = Nothing
+            _CobrarImposto_MvPar_J = Nothing
+            _CobrarCorrecao_MvPar_J = Nothing
+            _CobrarCPMF_MvPar_J = Nothing
+            _RepassarLocador_MvPar_J = Nothing
+            _BegEndParc_MvPar_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1035,6 +1035,12 @@ Public MustInherit Class _ModVenPlanoIdx
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumMven_MvIdx_J = Nothing
+			_NumPlano_MvIdx_J = Nothing
+			_CodIdx_MvIdx_J = Nothing
+			_BuscaDtContr_MvIdx_J = Nothing
+			_DataIni_MvIdx_J = Nothing
+			_QtdDifMesesDtContr_MvIdx_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As _ModVenPlanoIdx.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

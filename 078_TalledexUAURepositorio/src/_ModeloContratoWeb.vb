@@ -816,6 +816,10 @@ Public MustInherit Class _ModeloContratoWeb
 
            Protected Sub ClearJoinConditions()
                Me._joinparameter.JoinConditions.Clear()
+               Me._Num_mcw_J = Nothing
+               Me._NomeDoc_mcw_J = Nothing
+               Me._UsrCad_mcw_J = Nothing
+               Me._DataCad_mcw_J = Nothing
            End Sub
 
 

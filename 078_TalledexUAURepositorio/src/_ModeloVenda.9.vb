@@ -406,8 +406,8 @@ Partial Public MustInherit Class _ModeloVenda
 
 		''' <summary>
 		''' Per-column cache of join conditions, filled lazily by the matching property.
-		''' ClearJoinConditions does not reset these fields, so a property read after a clear
-		''' returns the condition obtained before the clear.
+		''' ClearJoinConditions sets these fields back to Nothing, so a property read after a
+		''' clear registers a new condition.
 		''' </summary>
 		Private _Num_Mven_J As JoinCondition = Nothing
 		Private _Descricao_Mven_J As JoinCondition = Nothing
@@ -502,11 +502,62 @@ Partial Public MustInherit Class _ModeloVenda
 		End Sub
 
 		''' <summary>
-		''' Empties only the JoinParameter's dictionary. The cached per-column fields and the
-		''' tear-off are kept.
+		''' Empties the JoinParameter's dictionary and sets the cached per-column fields
+		''' back to Nothing. The tear-off is kept.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_Mven_J = Nothing
+			Me._Descricao_Mven_J = Nothing
+			Me._GerarResiduo_MVen_J = Nothing
+			Me._ReajusteAnual_Mven_J = Nothing
+			Me._CorrecaoAtr_Mven_J = Nothing
+			Me._RetroagirIdx_Mven_J = Nothing
+			Me._JurContrato_Mven_J = Nothing
+			Me._CorrecaoProRata_Mven_J = Nothing
+			Me._Adiantamento_Mven_J = Nothing
+			Me._Multa_Mven_J = Nothing
+			Me._Juros_Mven_J = Nothing
+			Me._CarenciaAtraso_Mven_J = Nothing
+			Me._PlanoIndexador_Mven_J = Nothing
+			Me._UsrCad_Mven_J = Nothing
+			Me._DataCad_Mven_J = Nothing
+			Me._Atinat_Mven_J = Nothing
+			Me._AniversarioContr_Mven_J = Nothing
+			Me._CobrarTaxaBol_Mven_J = Nothing
+			Me._CapProvisaoCurto_Mven_J = Nothing
+			Me._CapProvisaoLongo_Mven_J = Nothing
+			Me._CarenciaAtrasoCorrecao_Mven_J = Nothing
+			Me._AntecipaCorrecao_Mven_J = Nothing
+			Me._CobrarJurosRecPosChave_Mven_J = Nothing
+			Me._MultaFracionada_Mven_J = Nothing
+			Me._AntecipaJurosLinear_mven_J = Nothing
+			Me._PeriodoMesReajuste_Mven_J = Nothing
+			Me._ZerarCorrecaoNegativa_Mven_J = Nothing
+			Me._JuroAtrasoMensal_mven_J = Nothing
+			Me._CorrecaoCrescente_Mven_J = Nothing
+			Me._CorrecaoAtrasoPerson_mven_J = Nothing
+			Me._DiaRepasse_Mven_J = Nothing
+			Me._Anexos_mven_J = Nothing
+			Me._PendAprov_mven_J = Nothing
+			Me._JurosAnual_Mven_J = Nothing
+			Me._PeriodoMesJuros_Mven_J = Nothing
+			Me._BuscaDtContrDataBaseResiduo_mven_J = Nothing
+			Me._DataBaseResiduo_mven_J = Nothing
+			Me._QtdDifMesesDataBaseResiduo_mven_J = Nothing
+			Me._AnteciparCorrecaoProxPer_Mven_J = Nothing
+			Me._HistLancVenda_mven_J = Nothing
+			Me._HistLancRecebidas_mven_J = Nothing
+			Me._HistLancProvJurosCorre_mven_J = Nothing
+			Me._HistLancImposto_mven_J = Nothing
+			Me._CobrarHonorario_Mven_J = Nothing
+			Me._PercentHonorario_Mven_J = Nothing
+			Me._TipoContrato_Mven_J = Nothing
+			Me._MetodoAmortizacao_Mven_J = Nothing
+			Me._IndicePrecoPreObra_Mven_J = Nothing
+			Me._IndicePrecoPosObra_Mven_J = Nothing
+			Me._JurosAnualPercent_Mven_J = Nothing
+			Me._AplicacaoJuros_Mven_J = Nothing
 		End Sub
 
 		''' <summary>

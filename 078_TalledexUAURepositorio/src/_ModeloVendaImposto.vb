@@ -246,6 +246,9 @@ Public MustInherit Class _ModeloVendaImposto
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumMven_mvi_J = Nothing
+            _CodDescCon_mvi_J = Nothing
+            _CAP_mvi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

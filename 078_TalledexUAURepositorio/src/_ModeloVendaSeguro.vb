@@ -690,6 +690,13 @@ Public MustInherit Class _ModeloVendaSeguro
 
 		Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_mvseg_J = Nothing
+            Me._Tipo_mvseg_J = Nothing
+            Me._PorTaxa_mvseg_J = Nothing
+            Me._Valor_mvseg_J = Nothing
+            Me._UsrCad_mvseg_J = Nothing
+            Me._DataCad_mvseg_J = Nothing
+            Me._Cap_mvseg_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 

@@ -930,6 +930,12 @@ End Class
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_MotDes_J = Nothing
+            Me._DescMotivo_MotDes_J = Nothing
+            Me._Descricao_MotDes_J = Nothing
+            Me._DataAlt_MotDes_J = Nothing
+            Me._UsrAlt_MotDes_J = Nothing
+            Me._AtInat_MotDes_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1138,6 +1138,16 @@ Public MustInherit Class _MotivoLic
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_MotL_J = Nothing
+			_Descricao_MotL_J = Nothing
+			_DecTerc_MotL_J = Nothing
+			_DiasIden_MotL_J = Nothing
+			_DescontaFerias_MotL_J = Nothing
+			_NumMot_MotL_J = Nothing
+			_CodMotAfast_MotL_J = Nothing
+			_DataAlt_MotL_J = Nothing
+			_UsrAlt_MotL_J = Nothing
+			_Anexos_MotL_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2242,9 +2242,25 @@ Public MustInherit Class _MovFunc
 
 		Protected Sub ClearJoinConditions()
 
-			' Only the join parameter's dictionary is cleared. The _J fields of this
-			' JoinClause keep whatever they hold.
+			' The join parameter's dictionary is cleared and the _J fields of this
+			' JoinClause are set back to Nothing.
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCapRH_MovF_J = Nothing
+			Me._Num_MovF_J = Nothing
+			Me._MesMov_MovF_J = Nothing
+			Me._SemanaMov_MovF_J = Nothing
+			Me._TipoMov_MovF_J = Nothing
+			Me._CodProvDesc_MovF_J = Nothing
+			Me._Qtde_MovF_J = Nothing
+			Me._Valor_MovF_J = Nothing
+			Me._UsrAlt_MovF_J = Nothing
+			Me._DataAlt_MovF_J = Nothing
+			Me._Anexos_MovF_J = Nothing
+			Me._NumFer_MovF_J = Nothing
+			Me._DataAnoAq_MovF_J = Nothing
+			Me._QtdeReal_MovF_J = Nothing
+			Me._ParametroQtde_MovF_J = Nothing
+			Me._NumReaj_MovF_J = Nothing
 
 		End Sub
 

@@ -775,6 +775,10 @@ Public MustInherit Class _MovFuncLic
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_Mfl_J = Nothing
+            _NumMovF_Mfl_J = Nothing
+            _NumLF_Mfl_J = Nothing
+            _NumMot_Mfl_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

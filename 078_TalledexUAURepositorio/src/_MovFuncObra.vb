@@ -1753,6 +1753,17 @@ Public MustInherit Class _MovFuncObra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_MovFObra_J = Nothing
+            _Obra_MovFObra_J = Nothing
+            _NumCapRH_MovFObra_J = Nothing
+            _NumMovFunc_MovFObra_J = Nothing
+            _SemanaMov_MovFObra_J = Nothing
+            _TipoMov_MovFObra_J = Nothing
+            _Qtde_MovFObra_J = Nothing
+            _Valor_MovFObra_J = Nothing
+            _UsrAlt_MovFObra_J = Nothing
+            _DataAlt_MovFObra_J = Nothing
+            _Anexos_MovFObra_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

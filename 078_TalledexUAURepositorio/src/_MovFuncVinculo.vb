@@ -1137,6 +1137,18 @@ Public MustInherit Class _MovFuncVinculo
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._NumCapRH_MovFVinc_J = Nothing
+			Me._CodPes_MovFVinc_J = Nothing
+			Me._MesMov_MovFVinc_J = Nothing
+			Me._CodCTrab_MovFVinc_J = Nothing
+			Me._NumMovFBase_MovFVinc_J = Nothing
+			Me._ValorMovBase_MovFVinc_J = Nothing
+			Me._NumMovFDesc_MovFVinc_J = Nothing
+			Me._ValorMovDesc_MovFVinc_J = Nothing
+			Me._Anexos_MovFVinc_J = Nothing
+			Me._UsrCad_MovFVinc_J = Nothing
+			Me._DataCad_MovFVinc_J = Nothing
+			Me._TipoCalculo_MovFVinc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, _

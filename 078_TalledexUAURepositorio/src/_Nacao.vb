@@ -1124,6 +1124,16 @@ Public MustInherit Class [_Nacao]
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Codigo_Nacao_J = Nothing
+			Me._Descr_Nacao_J = Nothing
+			Me._UsrCad_Nacao_J = Nothing
+			Me._DataCad_Nacao_J = Nothing
+			Me._Anexos_Nacao_J = Nothing
+			Me._CodNacaoRAIS_Nacao_J = Nothing
+			Me._Nacionalidade_Nacao_J = Nothing
+			Me._CodBancoCentral_Nacao_J = Nothing
+			Me._AtInat_Nacao_J = Nothing
+			Me._ESocial_Nacao_J = Nothing
 		End Sub
 
 	

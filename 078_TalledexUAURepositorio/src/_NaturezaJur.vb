@@ -726,6 +726,11 @@ Public MustInherit Class _NaturezaJur
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_njr_J = Nothing
+            _Descricao_njr_J = Nothing
+            _DataCad_njr_J = Nothing
+            _UsrCad_njr_J = Nothing
+            _Anexos_njr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

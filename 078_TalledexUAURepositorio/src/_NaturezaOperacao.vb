@@ -840,6 +840,11 @@ Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_nop_J = Nothing
+            Me._Descr_nop_J = Nothing
+            Me._AtInat_nop_J = Nothing
+            Me._DataCad_nop_J = Nothing
+            Me._UsrCad_nop_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -747,6 +747,13 @@ Public MustInherit Class _NaturezaOperacaoNFe
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_nonfe_J = Nothing
+            _Descr_nonfe_J = Nothing
+            _AtInat_nonfe_J = Nothing
+            _DataCad_nonfe_J = Nothing
+            _UsrCad_nonfe_J = Nothing
+            _FinalidadeNFe_nonfe_J = Nothing
+            _NFReferenciada_nonfe_J = Nothing
         End Sub
 
 

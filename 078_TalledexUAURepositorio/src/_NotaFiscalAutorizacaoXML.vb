@@ -1057,6 +1057,12 @@ Public MustInherit Class _NotaFiscalAutorizacaoXML
 		''' </SUMMARY>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_nfax_J = Nothing
+			_EmpresaNF_nfax_J = Nothing
+			_NumNF_nfax_J = Nothing
+			_CodPes_nfax_J = Nothing
+			_UsrCad_nfax_J = Nothing
+			_DataCad_nfax_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition( _

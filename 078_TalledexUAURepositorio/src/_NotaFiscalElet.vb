@@ -2407,12 +2407,29 @@ Public MustInherit Class _NotaFiscalElet
 		End Sub
 
 		''' <summary>
-		''' Only the join's condition collection is cleared. The cached _J fields keep pointing
-		''' at conditions that are no longer in JoinConditions, and reading them afterwards does
-		''' not add those conditions back.
+		''' The join's condition collection is cleared and the cached _J fields are set back to
+		''' Nothing, so reading them afterwards adds new conditions.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_nfe_J = Nothing
+			Me._NumNf_nfe_J = Nothing
+			Me._ChaveNFe_nfe_J = Nothing
+			Me._ObsCancelamentoNFe_nfe_J = Nothing
+			Me._NaturezaOperacaoNFe_nfe_J = Nothing
+			Me._ObsNFe_nfe_J = Nothing
+			Me._Situacao_nfe_J = Nothing
+			Me._Protocolo_nfe_J = Nothing
+			Me._CRT_nfe_J = Nothing
+			Me._ArquivoXML_nfe_J = Nothing
+			Me._ProtocoloCancelamento_nfe_J = Nothing
+			Me._ArquivoCanceladoXML_nfe_J = Nothing
+			Me._ExigibilidadeISS_nfe_J = Nothing
+			Me._IncentivoFiscalISS_nfe_J = Nothing
+			Me._NumSeqCancelamentoNFe_nfe_J = Nothing
+			Me._FinalidadeNFe_nfe_J = Nothing
+			Me._TipoDebito_nfe_J = Nothing
+			Me._TipoNFCredito_nfe_J = Nothing
 		End Sub
 
 		' AddJoinCondition é usado quando um elemento do join faz um join com uma coluna de um Join criado com FromJoinClause

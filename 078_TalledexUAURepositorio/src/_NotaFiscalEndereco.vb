@@ -535,6 +535,18 @@ Public MustInherit Class _NotaFiscalEndereco
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_NfEnd_J = Nothing
+            Me._NumNf_NfEnd_J = Nothing
+            Me._Tipo_NfEnd_J = Nothing
+            Me._NumBrrLogBrr_NfEnd_J = Nothing
+            Me._NumLogrLogBrr_NfEnd_J = Nothing
+            Me._NumEnd_NfEnd_J = Nothing
+            Me._Compl_NfEnd_J = Nothing
+            Me._CNPJ_NfEnd_J = Nothing
+            Me._TipoPes_NfEnd_J = Nothing
+            Me._InscrEst_NfEnd_J = Nothing
+            Me._InscrMunic_NfEnd_J = Nothing
+            Me._Estrangeiro_NfEnd_J = Nothing
             Return
         End Sub
 

@@ -1024,6 +1024,18 @@ Partial Public Class _NotaFiscalEntElet
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_nfee_J = Nothing
+            _NumNfe_nfee_J = Nothing
+            _ObsCancelamentoNFe_nfee_J = Nothing
+            _NaturezaOperacaoNFe_nfee_J = Nothing
+            _ObsNFe_nfee_J = Nothing
+            _Situacao_nfee_J = Nothing
+            _Protocolo_nfee_J = Nothing
+            _CRT_nfee_J = Nothing
+            _ArquivoXML_nfee_J = Nothing
+            _ProtocoloCancelamento_nfee_J = Nothing
+            _ArquivoCanceladoXML_nfee_J = Nothing
+            _NumSeqCancelamentoNFe_nfee_J = Nothing
         End Sub
 
 		#Region "AddJoinCondition"

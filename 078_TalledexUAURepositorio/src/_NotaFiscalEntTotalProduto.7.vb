@@ -539,6 +539,44 @@ Partial Public MustInherit Class _NotaFiscalEntTotalProduto
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_nfetp_J = Nothing
+            Me._NumNfe_nfetp_J = Nothing
+            Me._ValTotProd_nfetp_J = Nothing
+            Me._ValBaseIcms_nfetp_J = Nothing
+            Me._ValIcms_nfetp_J = Nothing
+            Me._ValBaseIcmsSub_nfetp_J = Nothing
+            Me._ValIcmsSub_nfetp_J = Nothing
+            Me._ValFrete_nfetp_J = Nothing
+            Me._ValSeguro_nfetp_J = Nothing
+            Me._ValIpi_nfetp_J = Nothing
+            Me._SomaTotNFIcmsSub_nfetp_J = Nothing
+            Me._IncideIcmsFrete_nfetp_J = Nothing
+            Me._SomaTotNfFrete_nfetp_J = Nothing
+            Me._IncideIcmsSeguro_nfetp_J = Nothing
+            Me._SomaTotNfSeguro_nfetp_J = Nothing
+            Me._IncideIcmsDespAcess_nfetp_J = Nothing
+            Me._SomaTotNfDespAcess_nfetp_J = Nothing
+            Me._ValDesconto_nfetp_J = Nothing
+            Me._ValDespAcess_nfetp_J = Nothing
+            Me._ValBaseIPI_nfetp_J = Nothing
+            Me._ValBasePisCredito_nfetp_J = Nothing
+            Me._ValPisCredito_nfetp_J = Nothing
+            Me._ValBaseCofinsCredito_nfetp_J = Nothing
+            Me._ValCofinsCredito_nfetp_J = Nothing
+            Me._IncideIPIFrete_nfetp_J = Nothing
+            Me._IncideIPISeguro_nfetp_J = Nothing
+            Me._IncideIPIDespAcess_nfetp_J = Nothing
+            Me._IncideIPIDesconto_nfetp_J = Nothing
+            Me._ValBaseCBSIBS_nfetp_J = Nothing
+            Me._ValCBS_nfetp_J = Nothing
+            Me._ValIBSUF_nfetp_J = Nothing
+            Me._ValIBSMunicipio_nfetp_J = Nothing
+            Me._NumCimpCBS_nfetp_J = Nothing
+            Me._NumCimpIBSUF_nfetp_J = Nothing
+            Me._NumCimpIBSMun_nfetp_J = Nothing
+            Me._CodImpostoCBS_nfetp_J = Nothing
+            Me._CodImpostoIBSUF_nfetp_J = Nothing
+            Me._CodImpostoIBSMun_nfetp_J = Nothing
         End Sub
 
         ''' <summary>

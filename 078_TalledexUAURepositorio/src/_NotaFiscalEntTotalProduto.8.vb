@@ -29,7 +29,7 @@ Partial Public MustInherit Class _NotaFiscalEntTotalProduto
 
         ''' <summary>
         ''' Same caching rule as ValTotProd_nfetp: one fetch through TearOff, then the cached
-        ''' instance for the rest of this object's life.
+        ''' instance until ClearJoinConditions sets the field back to Nothing.
         ''' </summary>
         Public ReadOnly Property ValBaseIcms_nfetp() As JoinCondition
             Get

@@ -1111,6 +1111,12 @@ Public MustInherit Class _NotaFiscalEntTotalProdutoXML
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Identificador_nfetp_J = Nothing
+			Me._IdentificadorNFe_nfetp_J = Nothing
+			Me._ValTotProd_nfetp_J = Nothing
+			Me._ValBaseICMS_nfetp_J = Nothing
+			Me._ValICMS_nfetp_J = Nothing
+			Me._ValIPI_nfetp_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -310,11 +310,100 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
 
         ''' <summary>
         ''' This empties the condition dictionary, so the next AddJoinCondition for a key builds
-        ''' a new object. The cached fields behind the column properties are not reset here, and
-        ''' a property read after a clear still returns the object it cached before.
+        ''' a new object. The cached fields behind the column properties are set back to Nothing
+        ''' too, so a property read after a clear registers a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_nfets_J = Nothing
+            _NumNfe_nfets_J = Nothing
+            _ISSNota_nfets_J = Nothing
+            _PorcISS_nfets_J = Nothing
+            _ValTotServ_nfets_J = Nothing
+            _OrigemBaseCalcISS_nfets_J = Nothing
+            _ValISS_nfets_J = Nothing
+            _DeduzirNfISS_nfets_J = Nothing
+            _PorcIRRF_nfets_J = Nothing
+            _OrigemBaseCalcIRRF_nfets_J = Nothing
+            _ValIRRF_nfets_J = Nothing
+            _DeduzirNfIRRF_nfets_J = Nothing
+            _PorcPIS_nfets_J = Nothing
+            _OrigemBaseCalcPIS_nfets_J = Nothing
+            _ValPIS_nfets_J = Nothing
+            _DeduzirNfPIS_nfets_J = Nothing
+            _PorcCOFINS_nfets_J = Nothing
+            _OrigemBaseCalcCOFINS_nfets_J = Nothing
+            _ValCOFINS_nfets_J = Nothing
+            _DeduzirNfCOFINS_nfets_J = Nothing
+            _PorcCSSL_nfets_J = Nothing
+            _OrigemBaseCalcCSSL_nfets_J = Nothing
+            _ValCSSL_nfets_J = Nothing
+            _DeduzirNfCSSL_nfets_J = Nothing
+            _PorcINSS_nfets_J = Nothing
+            _OrigemBaseCalcINSS_nfets_J = Nothing
+            _ValINSS_nfets_J = Nothing
+            _DeduzirNfINSS_nfets_J = Nothing
+            _ValBenSociais_nfets_J = Nothing
+            _CodImpostoIRRF_nfets_J = Nothing
+            _CodImpostoPIS_nfets_J = Nothing
+            _CodImpostoCOFINS_nfets_J = Nothing
+            _CodImpostoCSSL_nfets_J = Nothing
+            _CodImpostoINSS_nfets_J = Nothing
+            _CodImpostoISS_nfets_J = Nothing
+            _PorcBaseCalculoISS_nfets_J = Nothing
+            _ValBaseCalculoISS_nfets_J = Nothing
+            _PorcBaseCalculoIRRF_nfets_J = Nothing
+            _ValBaseCalculoIRRF_nfets_J = Nothing
+            _PorcBaseCalculoPIS_nfets_J = Nothing
+            _ValBaseCalculoPIS_nfets_J = Nothing
+            _PorcBaseCalculoCOFINS_nfets_J = Nothing
+            _ValBaseCalculoCOFINS_nfets_J = Nothing
+            _PorcBaseCalculoCSSL_nfets_J = Nothing
+            _ValBaseCalculoCSSL_nfets_J = Nothing
+            _PorcBaseCalculoINSS_nfets_J = Nothing
+            _ValBaseCalculoINSS_nfets_J = Nothing
+            _ValParcDeduzirIRRF_nfets_J = Nothing
+            _ValBasePisCredito_nfets_J = Nothing
+            _ValPisCredito_nfets_J = Nothing
+            _ValBaseCofinsCredito_nfets_J = Nothing
+            _ValCofinsCredito_nfets_J = Nothing
+            _NumCimpISS_nfets_J = Nothing
+            _NumCimpIRRF_nfets_J = Nothing
+            _NumCimpPIS_nfets_J = Nothing
+            _NumCimpCOFINS_nfets_J = Nothing
+            _NumCimpCSLL_nfets_J = Nothing
+            _NumCimpINSS_nfets_J = Nothing
+            _OrigemBaseCalcINSSAdicional_nfets_J = Nothing
+            _PorcBaseCalculoINSSAdicional_nfets_J = Nothing
+            _PorcINSSAdicional_nfets_J = Nothing
+            _DeduzirNfINSSAdicional_nfets_J = Nothing
+            _TipoINSSAdicional_nfets_J = Nothing
+            _ValINSSAdicional_nfets_J = Nothing
+            _ValBaseCalculoINSSAdicional_nfets_J = Nothing
+            _ISSPossuiDiferencaXML_nfets_J = Nothing
+            _IRRFPossuiDiferencaXML_nfets_J = Nothing
+            _PISPossuiDiferencaXML_nfets_J = Nothing
+            _COFINSPossuiDiferencaXML_nfets_J = Nothing
+            _CSLLPossuiDiferencaXML_nfets_J = Nothing
+            _INSSPossuiDiferencaXML_nfets_J = Nothing
+            _PorcCBS_nfets_J = Nothing
+            _PorcCBSEfetiva_nfets_J = Nothing
+            _PorcIBSUF_nfets_J = Nothing
+            _PorcIBSUFEfetiva_nfets_J = Nothing
+            _PorcIBSMunicipio_nfets_J = Nothing
+            _PorcIBSMunicipioEfetiva_nfets_J = Nothing
+            _ValBaseCBSIBS_nfets_J = Nothing
+            _ValCBS_nfets_J = Nothing
+            _ValIBSUF_nfets_J = Nothing
+            _ValIBSMunicipio_nfets_J = Nothing
+            _NumCimpCBS_nfets_J = Nothing
+            _NumCimpIBSUF_nfets_J = Nothing
+            _NumCimpIBSMun_nfets_J = Nothing
+            _PorcentReducaoCBS_nfets_J = Nothing
+            _PorcentReducaoIBS_nfets_J = Nothing
+            _CodImpostoCBS_nfets_J = Nothing
+            _CodImpostoIBSUF_nfets_J = Nothing
+            _CodImpostoIBSMun_nfets_J = Nothing
         End Sub
 
 

@@ -1081,6 +1081,15 @@ cmd.Parameters(Parameters.Identificador_nfets.Name).Direction = gblt_UAUADODB.Pa
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Identificador_nfets_J = Nothing
+            Me._IdentificadorNFe_nfets_J = Nothing
+            Me._ValTotServ_nfets_J = Nothing
+            Me._ValISS_nfets_J = Nothing
+            Me._ValIRRF_nfets_J = Nothing
+            Me._ValPIS_nfets_J = Nothing
+            Me._ValCOFINS_nfets_J = Nothing
+            Me._ValCSLL_nfets_J = Nothing
+            Me._ValINSS_nfets_J = Nothing
         End Sub
 
 

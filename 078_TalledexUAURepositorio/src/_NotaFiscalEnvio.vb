@@ -787,6 +787,9 @@ Public MustInherit Class _NotaFiscalEnvio
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Empresa_nfev_J = Nothing
+				_NumNf_nfev_J = Nothing
+				_NumNflt_nfev_J = Nothing
 			End Sub
 
 		''' <summary>

@@ -885,6 +885,12 @@ Public MustInherit Class _NotaFiscalLoteNFe
 			Protected Sub ClearJoinConditions()
 
 				_joinparameter.JoinConditions.Clear()
+				_Num_nfle_J = Nothing
+				_NumLote_nfle_J = Nothing
+				_DataEnvio_nfle_J = Nothing
+				_NumRecibo_nfle_J = Nothing
+				_ObsRetorno_nfle_J = Nothing
+				_Usrcad_nfle_J = Nothing
 
 			End Sub
 

@@ -803,6 +803,11 @@ Partial Public MustInherit Class _NotaFiscalLoteRPSNfse
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_nflt_J = Nothing
+            _DataCad_nflt_J = Nothing
+            _ObsRetorno_nflt_J = Nothing
+            _TipoEnvio_nflt_J = Nothing
+            _UsrCad_nflt_J = Nothing
         End Sub
 
         ''' <summary>

@@ -309,6 +309,10 @@ Public Class JoinClause
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumNflt_nflr_J = Nothing
+            _NumProtocoloRec_nflr_J = Nothing
+            _SituacaoLote_nflr_J = Nothing
+            _NumLote_nflr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1008,6 +1008,12 @@ Public MustInherit Class _NotaFiscalReferenciada
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._EmpresaNF_nfr_J = Nothing
+            Me._NumNF_nfr_J = Nothing
+            Me._Num_nfr_J = Nothing
+            Me._EntSai_nfr_J = Nothing
+            Me._EmpresaNFRef_nfr_J = Nothing
+            Me._NumNFRef_nfr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _

@@ -2878,6 +2878,34 @@ End Sub
 ''' </summary>
 Protected Sub ClearJoinConditions()
 _joinparameter.JoinConditions.Clear()
+_Empresa_nfse_J = Nothing
+_NumNf_nfse_J = Nothing
+_CodVerificacao_nfse_J = Nothing
+_NaturezaOperacao_nfse_J = Nothing
+_RegimeEspecialTributacao_nfse_J = Nothing
+_OptanteSimplesNacional_nfse_J = Nothing
+_IncetivadorCultural_nfse_J = Nothing
+_CodTributacaoMunicipio_nfse_J = Nothing
+_NumGuia_nfse_J = Nothing
+_DataQuitacaoGuia_nfse_J = Nothing
+_EmpresaNfSub_nfse_J = Nothing
+_NumNfSub_nfse_J = Nothing
+_CEIObra_nfse_J = Nothing
+_CodigoART_nfse_J = Nothing
+_MatriculaObraPrefeitura_nfse_J = Nothing
+_AmbienteEmissao_nfse_J = Nothing
+_ChaveNFSe_nfse_J = Nothing
+_ArquivoXML_nfse_J = Nothing
+_STCBS_nfse_J = Nothing
+_NumSTCBS_nfse_J = Nothing
+_ClassTribCBS_nfse_J = Nothing
+_NumCTCBS_nfse_J = Nothing
+_STCBSReg_nfse_J = Nothing
+_NumSTCBSReg_nfse_J = Nothing
+_ClassTribCBSReg_nfse_J = Nothing
+_NumCTCBSReg_nfse_J = Nothing
+_CodigoTiop_nfse_J = Nothing
+_TipoOperacao_nfse_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

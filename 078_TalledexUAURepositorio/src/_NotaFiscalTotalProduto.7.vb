@@ -310,12 +310,46 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
 		End Sub
 
 		''' <summary>
-		''' This empties only the dictionary in the JoinParameter. The cached fields below are not
-		''' reset, so a typed property read after this returns the condition it cached before the
-		''' clear.
+		''' This empties the dictionary in the JoinParameter and sets the cached fields below back
+		''' to Nothing, so a typed property read after this registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_nftp_J = Nothing
+			Me._NumNf_nftp_J = Nothing
+			Me._ValTotProd_nftp_J = Nothing
+			Me._ValBaseIcms_nftp_J = Nothing
+			Me._ValIcms_nftp_J = Nothing
+			Me._ValBaseIcmsSub_nftp_J = Nothing
+			Me._ValIcmsSub_nftp_J = Nothing
+			Me._ValFrete_nftp_J = Nothing
+			Me._ValSeguro_nftp_J = Nothing
+			Me._ValDespAcess_nftp_J = Nothing
+			Me._ValIpi_nftp_J = Nothing
+			Me._SomaTotNFIcmsSub_nftp_J = Nothing
+			Me._IncideIcmsFrete_nftp_J = Nothing
+			Me._SomaTotNfFrete_nftp_J = Nothing
+			Me._IncideIcmsSeguro_nftp_J = Nothing
+			Me._SomaTotNfSeguro_nftp_J = Nothing
+			Me._IncideIcmsDespAcess_nftp_J = Nothing
+			Me._SomaTotNfDespAcess_nftp_J = Nothing
+			Me._ValDesconto_nftp_J = Nothing
+			Me._ValBaseIPI_nftp_J = Nothing
+			Me._ValBasePisDebito_nftp_J = Nothing
+			Me._ValPisDebito_nftp_J = Nothing
+			Me._ValBaseCofinsDebito_nftp_J = Nothing
+			Me._ValCofinsDebito_nftp_J = Nothing
+			Me._IncideIPIFrete_nftp_J = Nothing
+			Me._IncideIPISeguro_nftp_J = Nothing
+			Me._IncideIPIDespAcess_nftp_J = Nothing
+			Me._IncideIPIDesconto_nftp_J = Nothing
+			Me._ValICMSUFDest_nftp_J = Nothing
+			Me._ValICMSDiferido_nftp_J = Nothing
+			Me._ValCMSDesonerado_nftp_J = Nothing
+			Me._ValBaseCBSIBS_nftp_J = Nothing
+			Me._ValCBS_nftp_J = Nothing
+			Me._ValIBSUF_nftp_J = Nothing
+			Me._ValIBSMunicipio_nftp_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
     Partial Public Class JoinClause
         ''' <summary>
         ''' These per-column caches start as Nothing. Each is filled the first time its property is
-        ''' read, and keeps that JoinCondition for the life of this JoinClause.
+        ''' read, and keeps that JoinCondition until ClearJoinConditions sets it back to Nothing.
         ''' </summary>
         Private _Empresa_nfts_J As JoinCondition = Nothing
         Private _NumNf_nfts_J As JoinCondition = Nothing
@@ -141,12 +141,86 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
         End Sub
 
 		''' <summary>
-		''' Only the JoinParameter's collection is emptied. The JoinCondition objects already cached
-		''' in the _J fields of this instance stay set, so the column properties go on returning
-		''' those same objects afterwards. The TearOff is not rebuilt either.
+		''' Empties the JoinParameter's collection and sets the _J fields of this instance back to
+		''' Nothing, so the column properties register new conditions on their next read. The
+		''' TearOff is not rebuilt.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_nfts_J = Nothing
+			_NumNf_nfts_J = Nothing
+			_ValTotServ_nfts_J = Nothing
+			_ISSNota_nfts_J = Nothing
+			_PorcBaseCalculoISS_nfts_J = Nothing
+			_ValBaseCalculoISS_nfts_J = Nothing
+			_PorcISS_nfts_J = Nothing
+			_OrigemBaseCalcISS_nfts_J = Nothing
+			_ValISS_nfts_J = Nothing
+			_DeduzirNfISS_nfts_J = Nothing
+			_PorcBaseCalculoIRRF_nfts_J = Nothing
+			_ValBaseCalculoIRRF_nfts_J = Nothing
+			_PorcIRRF_nfts_J = Nothing
+			_OrigemBaseCalcIRRF_nfts_J = Nothing
+			_ValIRRF_nfts_J = Nothing
+			_DeduzirNfIRRF_nfts_J = Nothing
+			_PorcBaseCalculoPIS_nfts_J = Nothing
+			_ValBaseCalculoPIS_nfts_J = Nothing
+			_PorcPIS_nfts_J = Nothing
+			_OrigemBaseCalcPIS_nfts_J = Nothing
+			_ValPIS_nfts_J = Nothing
+			_DeduzirNfPIS_nfts_J = Nothing
+			_PorcBaseCalculoCOFINS_nfts_J = Nothing
+			_ValBaseCalculoCOFINS_nfts_J = Nothing
+			_PorcCOFINS_nfts_J = Nothing
+			_OrigemBaseCalcCOFINS_nfts_J = Nothing
+			_ValCOFINS_nfts_J = Nothing
+			_DeduzirNfCOFINS_nfts_J = Nothing
+			_PorcBaseCalculoCSSL_nfts_J = Nothing
+			_ValBaseCalculoCSSL_nfts_J = Nothing
+			_PorcCSSL_nfts_J = Nothing
+			_OrigemBaseCalcCSSL_nfts_J = Nothing
+			_ValCSSL_nfts_J = Nothing
+			_DeduzirNfCSSL_nfts_J = Nothing
+			_PorcBaseCalculoINSS_nfts_J = Nothing
+			_ValBaseCalculoINSS_nfts_J = Nothing
+			_PorcINSS_nfts_J = Nothing
+			_OrigemBaseCalcINSS_nfts_J = Nothing
+			_ValINSS_nfts_J = Nothing
+			_DeduzirNfINSS_nfts_J = Nothing
+			_ValBenSociais_nfts_J = Nothing
+			_ValDesconto_nfts_J = Nothing
+			_IncideDescTotServ_nfts_J = Nothing
+			_CodImpostoIRRF_nfts_J = Nothing
+			_CodImpostoPIS_nfts_J = Nothing
+			_CodImpostoCOFINS_nfts_J = Nothing
+			_CodImpostoCSSL_nfts_J = Nothing
+			_CodImpostoINSS_nfts_J = Nothing
+			_CodImpostoISS_nfts_J = Nothing
+			_ValParcDeduzirIRRF_nfts_J = Nothing
+			_ValBasePisDebito_nfts_J = Nothing
+			_ValPisDebito_nfts_J = Nothing
+			_ValBaseCofinsDebito_nfts_J = Nothing
+			_ValCofinsDebito_nfts_J = Nothing
+			_PorcISSRetido_nfts_J = Nothing
+			_ValISSRetido_nfts_J = Nothing
+			_NumCimpISS_nfts_J = Nothing
+			_NumCimpIRRF_nfts_J = Nothing
+			_NumCimpPIS_nfts_J = Nothing
+			_NumCimpCOFINS_nfts_J = Nothing
+			_NumCimpCSLL_nfts_J = Nothing
+			_NumCimpINSS_nfts_J = Nothing
+			_PorcCBS_nfts_J = Nothing
+			_PorcCBSEfetiva_nfts_J = Nothing
+			_PorcIBSUF_nfts_J = Nothing
+			_PorcIBSUFEfetiva_nfts_J = Nothing
+			_PorcIBSMunicipio_nfts_J = Nothing
+			_PorcIBSMunicipioEfetiva_nfts_J = Nothing
+			_ValBaseCBSIBS_nfts_J = Nothing
+			_ValCBS_nfts_J = Nothing
+			_ValIBSUF_nfts_J = Nothing
+			_ValIBSMunicipio_nfts_J = Nothing
+			_PorcentReducaoCBS_nfts_J = Nothing
+			_PorcentReducaoIBS_nfts_J = Nothing
 		End Sub
 
         ' -----------------------------------------
@@ -203,7 +277,7 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
         ''' All column properties from here on follow the same pattern. The first read asks TearOff
         ''' for the condition and keeps it in the matching _J field. Every later read on this
         ''' JoinClause returns that same object without going back to TearOff. The cache is per
-        ''' JoinClause instance and is never reset by anything shown here.
+        ''' JoinClause instance, and ClearJoinConditions sets it back to Nothing.
         ''' </summary>
         Public ReadOnly Property Empresa_nfts() As JoinCondition
             Get

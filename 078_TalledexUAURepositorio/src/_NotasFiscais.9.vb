@@ -636,6 +636,59 @@ Partial Public MustInherit Class _NotasFiscais
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_nf_J = Nothing
+            Me._Serie_nf_J = Nothing
+            Me._Tipo_nf_J = Nothing
+            Me._Status_nf_J = Nothing
+            Me._IESubst_nf_J = Nothing
+            Me._DataEmis_nf_J = Nothing
+            Me._DataSaiEnt_nf_J = Nothing
+            Me._CodPes_nf_J = Nothing
+            Me._PracaPgto_nf_J = Nothing
+            Me._UfPgto_nf_J = Nothing
+            Me._ValorTotNota_nf_J = Nothing
+            Me._Especie_nf_J = Nothing
+            Me._Usuario_nf_J = Nothing
+            Me._Obs_nf_J = Nothing
+            Me._CondPgto_nf_J = Nothing
+            Me._CodFisc_nf_J = Nothing
+            Me._CodServAux_nf_J = Nothing
+            Me._DataCad_nf_J = Nothing
+            Me._EmpresaEscr_nf_J = Nothing
+            Me._Num_nf_J = Nothing
+            Me._NumCid_nf_J = Nothing
+            Me._NumNfAux_nf_J = Nothing
+            Me._NfEletronica_nf_J = Nothing
+            Me._IndPag_nf_J = Nothing
+            Me._CNAE_nf_J = Nothing
+            Me._RetiradaDif_nf_J = Nothing
+            Me._EntregaDif_nf_J = Nothing
+            Me._EspecieAux_nf_J = Nothing
+            Me._SerieAux_nf_J = Nothing
+            Me._SituacaoAux_nf_J = Nothing
+            Me._NumFinalAux_nf_J = Nothing
+            Me._NumPagLivroAux_nf_J = Nothing
+            Me._ObejtoIsentoAux_nf_J = Nothing
+            Me._NumMnf_nf_J = Nothing
+            Me._NaturezaOperacaoAux_nf_J = Nothing
+            Me._NumRPS_nf_J = Nothing
+            Me._Estrangeiro_nf_J = Nothing
+            Me._SPEDPisCofins_nf_J = Nothing
+            Me._NumNfle_nf_J = Nothing
+            Me._IncidenciaTributaria_nf_J = Nothing
+            Me._NumRPSPrefeitura_nf_J = Nothing
+            Me._NumCsf_nf_J = Nothing
+            Me._EnviarSPEDReinf_nf_J = Nothing
+            Me._CodigoTtsr_nf_J = Nothing
+            Me._Obra_nf_J = Nothing
+            Me._MeioPagamento_nf_J = Nothing
+            Me._TipoContribuinteICMS_nf_J = Nothing
+            Me._ConsumidorFinal_nf_J = Nothing
+            Me._DescrMeioPagamento_nf_J = Nothing
+            Me._Origem_nf_J = Nothing
+            Me._CodigoNbs_nf_J = Nothing
+            Me._CodigoTctn_nf_J = Nothing
+            Me._CodPesIntermediario_nf_J = Nothing
         End Sub
 
         ''' <summary>

@@ -777,6 +777,10 @@ End Class
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_nfa_J = Nothing
+			Me._Empresa_nfa_J = Nothing
+			Me._Data_nfa_J = Nothing
+			Me._Quantidade_nfa_J = Nothing
 		End Sub
 
 		''' <summary>

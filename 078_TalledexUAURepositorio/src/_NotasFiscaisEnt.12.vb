@@ -264,12 +264,75 @@ Partial Public MustInherit Class _NotasFiscaisEnt
 			End Sub
 
 			''' <summary>
-			''' Only the parameter's JoinConditions collection is emptied; the per-column fields of
-			''' this class keep the conditions they cached, and their properties go on returning
-			''' those same objects.
+			''' The parameter's JoinConditions collection is emptied, and the per-column fields of
+			''' this class are set back to Nothing, so their properties fetch new conditions
+			''' through TearOff.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Empresa_nfe_J = Nothing
+				_Serie_nfe_J = Nothing
+				_CodPes_nfe_J = Nothing
+				_Especie_nfe_J = Nothing
+				_NumNfAux_nfe_J = Nothing
+				_Usuario_nfe_J = Nothing
+				_Tipo_nfe_J = Nothing
+				_IESubst_nfe_J = Nothing
+				_DataEmis_nfe_J = Nothing
+				_DataSaiEnt_nfe_J = Nothing
+				_PracaPgto_nfe_J = Nothing
+				_UfPgto_nfe_J = Nothing
+				_ValorTotNota_nfe_J = Nothing
+				_UFNf_nfe_J = Nothing
+				_Obs_nfe_J = Nothing
+				_Status_nfe_J = Nothing
+				_CodServAux_nfe_J = Nothing
+				_DataCad_nfe_J = Nothing
+				_UsrCadStatus_nfe_J = Nothing
+				_DataCadStatus_nfe_J = Nothing
+				_EmpresaEscr_nfe_J = Nothing
+				_Num_nfe_J = Nothing
+				_EspecieAux_nfe_J = Nothing
+				_SerieAux_nfe_J = Nothing
+				_NumMnf_nfe_J = Nothing
+				_NfEletronica_nfe_J = Nothing
+				_NaturezaOperacaoAux_nfe_J = Nothing
+				_OptanteSimplesNacional_nfe_J = Nothing
+				_SPEDPisCofins_nfe_J = Nothing
+				_ObraRelAdm_nfe_J = Nothing
+				_NumRelAdm_nfe_J = Nothing
+				_ChaveNFe_nfe_J = Nothing
+				_NumCid_nfe_J = Nothing
+				_ClasseConsumo_nfe_J = Nothing
+				_TipoLigacao_nfe_J = Nothing
+				_GrupoTensao_nfe_J = Nothing
+				_TipoAssinante_nfe_J = Nothing
+				_Anexos_nfe_J = Nothing
+				_NFePropria_nfe_J = Nothing
+				_NumNfle_nfe_J = Nothing
+				_CodFisc_nfe_J = Nothing
+				_NumCsf_nfe_J = Nothing
+				_NumApd_nfe_J = Nothing
+				_EnviarSPEDReinf_nfe_J = Nothing
+				_CodigoTtsr_nfe_J = Nothing
+				_Obra_nfe_J = Nothing
+				_TipoContribuinteICMS_nfe_J = Nothing
+				_CodTributacaoMunicipio_nfe_J = Nothing
+				_CEIObra_nfe_J = Nothing
+				_Origem_nfe_J = Nothing
+				_RatearImpostosRetidos_nfe_J = Nothing
+				_CodigoTnrr_nfe_J = Nothing
+				_PgtoPremiacaoREINF_nfe_J = Nothing
+				_DataSorteioREINF_nfe_J = Nothing
+				_ValorPremioREINF_nfe_J = Nothing
+				_CodigoNbs_nfe_J = Nothing
+				_FinalidadeNFe_nfe_J = Nothing
+				_TipoDebito_nfe_J = Nothing
+				_TipoCredito_nfe_J = Nothing
+				_STCBS_nfe_J = Nothing
+				_NumSTCBS_nfe_J = Nothing
+				_ClassTribCBS_nfe_J = Nothing
+				_NumCTCBS_nfe_J = Nothing
 			End Sub
 
 			''' <summary>
@@ -308,8 +371,8 @@ Partial Public MustInherit Class _NotasFiscaisEnt
 
 			''' <summary>
 			''' As in every column property below, the condition comes from TearOff on first read
-			''' and is cached here, so later reads return the same object even if the join
-			''' parameter's conditions have since been cleared.
+			''' and is cached here, so later reads return the same object until
+			''' ClearJoinConditions resets the field.
 			''' </summary>
 			Public ReadOnly Property Empresa_nfe() As JoinCondition
 				Get

@@ -604,9 +604,10 @@ Partial Public MustInherit Class _NotasFiscaisEnt
 
 		''' <summary>
 		''' Lazy cache. The first read fetches the condition from TearOff and stores it in a
-		''' private field. After that, reads return the stored reference and never go back to
-		''' TearOff, even if the clause's collection changes later. If TearOff yields Nothing,
-		''' the field stays Nothing and the next read asks again.
+		''' private field. After that, reads return the stored reference and do not go back to
+		''' TearOff until ClearJoinConditions, even if the clause's collection changes
+		''' otherwise. If TearOff yields Nothing, the field stays Nothing and the next read
+		''' asks again.
 		''' </summary>
 		Public ReadOnly Property RatearImpostosRetidos_nfe() As Talledex.UAU.DAL.JoinCondition
 			Get
@@ -633,8 +634,8 @@ Partial Public MustInherit Class _NotasFiscaisEnt
 		End Property		
 
 		''' <summary>
-		''' Backed by _PgtoPremiacaoREINF_nfe_J. It is filled on the first read and reused for
-		''' as long as this JoinClause lives.
+		''' Backed by _PgtoPremiacaoREINF_nfe_J. It is filled on the first read and reused
+		''' until ClearJoinConditions.
 		''' </summary>
 		Public ReadOnly Property PgtoPremiacaoREINF_nfe() As Talledex.UAU.DAL.JoinCondition
 			Get
@@ -646,7 +647,7 @@ Partial Public MustInherit Class _NotasFiscaisEnt
 		End Property		
 
 		''' <summary>
-		''' Backed by _DataSorteioREINF_nfe_J. Once set, it is never cleared in this class.
+		''' Backed by _DataSorteioREINF_nfe_J. Only ClearJoinConditions clears it once set.
 		''' </summary>
 		Public ReadOnly Property DataSorteioREINF_nfe() As Talledex.UAU.DAL.JoinCondition
 			Get

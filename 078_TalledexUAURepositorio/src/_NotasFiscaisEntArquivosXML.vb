@@ -604,6 +604,12 @@ Public MustInherit Class _NotasFiscaisEntArquivosXML
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Identificador_nfe_J = Nothing
+            _TipoArquivo_nfe_J = Nothing
+            _Chave_nfe_J = Nothing
+            _ArquivoXML_nfe_J = Nothing
+            _DataCad_nfe_J = Nothing
+            _Status_nfe_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

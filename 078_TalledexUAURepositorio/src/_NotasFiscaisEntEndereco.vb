@@ -1356,6 +1356,17 @@ Public MustInherit Class _NotasFiscaisEntEndereco
         ''</summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_nfee_J = Nothing
+            _NumNfe_nfee_J = Nothing
+            _Tipo_nfee_J = Nothing
+            _NumBrrLogBrr_nfee_J = Nothing
+            _NumLogrLogBrr_nfee_J = Nothing
+            _NumEnd_nfee_J = Nothing
+            _Compl_nfee_J = Nothing
+            _CNPJ_Nfee_J = Nothing
+            _InscrEst_Nfee_J = Nothing
+            _InscrMunic_Nfee_J = Nothing
+            _TipoPes_Nfee_J = Nothing
         End Sub
 
         ''' <summary>

@@ -330,6 +330,11 @@ Public MustInherit Class _NotasFiscaisEntObsLanc
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_nfeol_J = Nothing
+			Me._NumNfe_nfeol_J = Nothing
+			Me._Num_nfeol_J = Nothing
+			Me._CodigoTolf_nfeol_J = Nothing
+			Me._DescrCompl_nfeol_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

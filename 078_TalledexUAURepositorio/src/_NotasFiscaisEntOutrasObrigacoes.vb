@@ -1354,11 +1354,21 @@ Public MustInherit Class _NotasFiscaisEntOutrasObrigacoes
 		End Sub
 
 		''' <summary>
-		''' Only derived clauses can drop all conditions. The cached _J fields below are not cleared
-		''' by this call.
+		''' Only derived clauses can drop all conditions. The cached _J fields below are set back
+		''' to Nothing by this call too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_nfeob_J = Nothing
+			Me._NumNfe_nfeob_J = Nothing
+			Me._NumNfeol_nfeob_J = Nothing
+			Me._Num_nfeob_J = Nothing
+			Me._CodigoTaai_nfeob_J = Nothing
+			Me._DescrCompl_nfeob_J = Nothing
+			Me._PorcICMS_nfeob_J = Nothing
+			Me._ValBaseIcms_nfeob_J = Nothing
+			Me._ValIcms_nfeob_J = Nothing
+			Me._ValOutros_nfeob_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -763,6 +763,12 @@ Public MustInherit Class _NotasFiscaisEntStatus
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_nfes_J = Nothing
+            Me._Empresa_nfes_J = Nothing
+            Me._NumNfe_nfes_J = Nothing
+            Me._Status_nfes_J = Nothing
+            Me._UsrAlt_nfes_J = Nothing
+            Me._DataAlt_nfes_J = Nothing
         End Sub
 
         Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -1240,6 +1240,18 @@ End Sub
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_nfet_J = Nothing
+            Me._NumNfe_nfet_J = Nothing
+            Me._Frete_nfet_J = Nothing
+            Me._Placa_nfet_J = Nothing
+            Me._UfPlaca_nfet_J = Nothing
+            Me._Qtde_nfet_J = Nothing
+            Me._Especie_nfet_J = Nothing
+            Me._Marca_nfet_J = Nothing
+            Me._Numero_nfet_J = Nothing
+            Me._PesoBruto_nfet_J = Nothing
+            Me._PesoLiquido_nfet_J = Nothing
+            Me._CodPes_nfet_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

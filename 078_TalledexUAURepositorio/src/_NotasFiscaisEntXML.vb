@@ -1307,6 +1307,20 @@ Public MustInherit Class _NotasFiscaisEntXML
 
         Protected Sub ClearJoinConditions()
 	        Me._joinparameter.JoinConditions.Clear()
+	        Me._Identificador_nfe_J = Nothing
+	        Me._ChaveNFe_nfe_J = Nothing
+	        Me._ArquivoXML_nfe_J = Nothing
+	        Me._NumeroNFe_nfe_J = Nothing
+	        Me._Tipo_nfe_J = Nothing
+	        Me._Especie_nfe_J = Nothing
+	        Me._Serie_nfe_J = Nothing
+	        Me._DataEmissao_nfe_J = Nothing
+	        Me._DataSaiEnt_nfe_J = Nothing
+	        Me._ValorTotNota_nfe_J = Nothing
+	        Me._CNPJEmitente_nfe_J = Nothing
+	        Me._CNPJDestinatario_nfe_J = Nothing
+	        Me._CodigoServico_nfe_J = Nothing
+	        Me._OptanteSimplesNacional_nfe_J = Nothing
         End Sub 
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _NotasFiscaisEntXML.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 

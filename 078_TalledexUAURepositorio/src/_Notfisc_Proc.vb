@@ -652,6 +652,12 @@ Public Sub Item(ByVal Index As Integer)
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_proc_J = Nothing
+		Me._Num_Proc_J = Nothing
+		Me._NumParc_Proc_J = Nothing
+		Me._Obra_Proc_J = Nothing
+		Me._NumNfe_Proc_J = Nothing
+		Me._PorcentParcela_proc_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As _Notfisc_Proc.JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

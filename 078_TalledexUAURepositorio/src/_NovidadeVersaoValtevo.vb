@@ -1462,6 +1462,16 @@ End Class
 
        Protected Sub ClearJoinConditions()
            _joinparameter.JoinConditions.Clear()
+           _NumTarefa_nva_J = Nothing
+           _DataNovidade_nva_J = Nothing
+           _DescricaoNovidade_nva_J = Nothing
+           _LinkEventoNovidade_nva_J = Nothing
+           _LinkVirtUAUNovidade_nva_J = Nothing
+           _LinkVirtUAU_nva_J = Nothing
+           _LinkEAD_nva_J = Nothing
+           _FrmNovidade_nva_J = Nothing
+           _LinkNovidade_nva_J = Nothing
+           _LinkNovidadeLancada_nva_J = Nothing
        End Sub
 
 

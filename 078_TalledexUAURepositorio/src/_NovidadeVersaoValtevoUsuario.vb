@@ -601,6 +601,10 @@ Public MustInherit Class _NovidadeVersaoValtevoUsuario
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumTarefa_nvau_J = Nothing
+            _UsrCad_nvau_J = Nothing
+            _DataCad_nvau_J = Nothing
+            _SincronizadoSuporteNet_nvau_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -977,6 +977,12 @@ Public MustInherit Class _NovidadesVersao
 
 		Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Modulo_NvV_J = Nothing
+				Me._Versao_NvV_J = Nothing
+				Me._NumTarefa_NvV_J = Nothing
+				Me._DescrTarefa_NvV_J = Nothing
+				Me._TarefaCritica_NvV_J = Nothing
+				Me._CodFrm_NvV_J = Nothing
 		End Sub
 
 		''' <summary>

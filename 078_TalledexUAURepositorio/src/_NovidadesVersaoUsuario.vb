@@ -1139,6 +1139,11 @@ Public MustInherit Class _NovidadesVersaoUsuario
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Modulo_nvu_J = Nothing
+            Me._Versao_nvu_J = Nothing
+            Me._NumTarefa_nvu_J = Nothing
+            Me._Usuario_nvu_J = Nothing
+            Me._Origem_nvu_J = Nothing
         End Sub
 #End Region
 

@@ -741,6 +741,8 @@ Public MustInherit Class _NumControl
 		
 		Protected Sub ClearJoinConditions()
 	    	Me._joinparameter.JoinConditions.Clear
+	    	Me._Chave_Nc_J = Nothing
+	    	Me._UltimoNum_Nc_J = Nothing
 	  End Sub
 		
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As UAU.DAL.WhereParameter.Operand = UAU.DAL.WhereParameter.Operand.Equal) As UAU.DAL.JoinCondition

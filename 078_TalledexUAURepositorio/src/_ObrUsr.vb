@@ -1090,6 +1090,12 @@ Public MustInherit Class _ObrUsr
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Usr_uo_J = Nothing
+		_Obr_uo_J = Nothing
+		_Emp_uo_J = Nothing
+		_Quem_uo_J = Nothing
+		_Anexos_uo_J = Nothing
+		_DataAlt_Uo_J = Nothing
 	End Sub	
 
 		''' <summary>

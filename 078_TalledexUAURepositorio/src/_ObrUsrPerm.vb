@@ -852,6 +852,13 @@ Public MustInherit Class _ObrUsrPerm
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Obra_po_J = Nothing
+            _Usr_po_J = Nothing
+            _Emp_po_J = Nothing
+            _Prg_po_J = Nothing
+            _Nivel_po_J = Nothing
+            _Quem_po_J = Nothing
+            _DataAlt_Po_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQUAL) As JoinCondition

@@ -779,6 +779,18 @@ Public MustInherit Class _ObraAprovacoes
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_oa_J = Nothing
+            Me._Obra_oa_J = Nothing
+            Me._NumAprovItemPedido_oa_J = Nothing
+            Me._NumAprovSimulacao_oa_J = Nothing
+            Me._NumAprovContrato_oa_J = Nothing
+            Me._NumAprovMedicao_oa_J = Nothing
+            Me._NumAprovSolicitacaoPlan_oa_J = Nothing
+            Me._NumAprovAcordoCorporativo_oa_J = Nothing
+            Me._NumAprovItemExtrapolado_oa_J = Nothing
+            Me._NumAprovItemReqCompra_oa_J = Nothing
+            Me._NumAprovFechaCompra_oa_J = Nothing
+            Me._NumAprovFaturamentoDireto_oa_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( _

@@ -551,6 +551,16 @@ Public MustInherit Class _ObraBlocoEtapa
 
 		Protected  Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_obe_J = Nothing
+			_Obra_obe_J = Nothing
+			_Num_obe_J = Nothing
+			_Cod_obe_J = Nothing
+			_Descr_obe_J = Nothing
+			_DataInicio_obe_J = Nothing
+			_DataFim_obe_J = Nothing
+			_DataEntrega_obe_J = Nothing
+			_UsrCad_obe_J = Nothing
+			_DataCad_obe_J = Nothing
 		End Sub
 
 

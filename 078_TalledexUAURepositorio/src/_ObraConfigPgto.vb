@@ -1079,6 +1079,12 @@ Public MustInherit Class _ObraConfigPgto
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ocp_J = Nothing
+            _Obra_ocp_J = Nothing
+            _Banco_ocp_J = Nothing
+            _TipoEmissaoPadrao_ocp_J = Nothing
+            _UsrCad_ocp_J = Nothing
+            _DataCad_ocp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equals) As JoinCondition

@@ -504,6 +504,15 @@ Public MustInherit Class _ObraEmpreendedor
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_obe_J = Nothing
+            Me._Obra_obe_J = Nothing
+            Me._CodPes_obe_J = Nothing
+            Me._UsrCad_obe_J = Nothing
+            Me._DataCad_obe_J = Nothing
+            Me._PorcObra_obe_J = Nothing
+            Me._ParticipaSecuritizacao_obe_J = Nothing
+            Me._ParticipaCalcReceita_obe_J = Nothing
+            Me._EmpresaCalcReceita_obe_J = Nothing
         End Sub
 
         '''' <summary>

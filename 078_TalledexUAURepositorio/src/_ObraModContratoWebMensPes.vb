@@ -628,11 +628,18 @@ Public MustInherit Class _ObraModContratoWebMensPes
         End Sub
 
         ''' <summary>
-        ''' Clears only the parameter's dictionary. The cached _J fields in this wrapper are not
-        ''' reset.
+        ''' Clears the parameter's dictionary. The cached _J fields in this wrapper are also set
+        ''' back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ocmp_J = Nothing
+            _Obra_ocmp_J = Nothing
+            _NumMcw_ocmp_J = Nothing
+            _TipoCli_ocmp_J = Nothing
+            _NumTexto_ocmp_J = Nothing
+            _UsrCad_ocmp_J = Nothing
+            _DataCad_ocmp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _ObraModContratoWebMensPes.JoinClause,ByVal ColumnParameter as UAUADODB.Parameter, _

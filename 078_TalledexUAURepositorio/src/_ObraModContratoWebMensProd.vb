@@ -1219,6 +1219,14 @@ Public MustInherit Class _ObraModContratoWebMensProd
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ocmp_J = Nothing
+            _Obra_ocmp_J = Nothing
+            _NumMcw_ocmp_J = Nothing
+            _NumProd_ocmp_J = Nothing
+            _TipoDoc_ocmp_J = Nothing
+            _NumTexto_ocmp_J = Nothing
+            _UsrCad_ocmp_J = Nothing
+            _DataCad_ocmp_J = Nothing
         End Sub
 
 

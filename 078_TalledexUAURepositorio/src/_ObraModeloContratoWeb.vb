@@ -584,6 +584,11 @@ Private _whereClause As WhereClause = Nothing
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_omcw_J = Nothing
+		_Obra_omcw_J = Nothing
+		_NumMcw_omcw_J = Nothing
+		_UsrCad_omcw_J = Nothing
+		_DataCad_omcw_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

@@ -1010,6 +1010,11 @@ Public MustInherit Class _ObraOrcamento
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_obrOrc_J = Nothing
+			_Empresa_obrOrc_J = Nothing
+			_Obra_obrOrc_J = Nothing
+			_ConsumirSaldoListaFatDireto_obrOrc_J = Nothing
+			_ControlarComprasLFF_obrOrc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1028,6 +1028,12 @@ Public MustInherit Class _ObraParametroProposta
 			
 		Protected Sub ClearJoinConditions()
 		    Me._joinparameter.JoinConditions.Clear()
+		    Me._Empresa_opp_J = Nothing
+		    Me._Obra_opp_J = Nothing
+		    Me._Dias_opp_J = Nothing
+		    Me._PorcRec_opp_J = Nothing
+		    Me._UsrCad_opp_J = Nothing
+		    Me._DataCad_opp_J = Nothing
 		End Sub
 	
            Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

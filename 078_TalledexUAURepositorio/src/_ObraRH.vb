@@ -1713,6 +1713,20 @@ Public MustInherit Class _ObraRH
 		''' </summary>
 		Protected Sub ClearJoinConditions() 
 			_joinparameter.JoinConditions.Clear() 
+			_Empresa_Orh_J = Nothing
+			_Obra_Orh_J = Nothing
+			_Tomador_Orh_J = Nothing
+			_CodPesTom_Orh_J = Nothing
+			_CodGPS_Orh_J = Nothing
+			_CnpjCei_Orh_J = Nothing
+			_EmpresaProc_Orh_J = Nothing
+			_ObraProc_Orh_J = Nothing
+			_Desoneracao_Orh_J = Nothing
+			_TipoCAEPF_Orh_J = Nothing
+			_TipoLotacaoTrib_Orh_J = Nothing
+			_EmpContratante_Orh_J = Nothing
+			_EmpProprietario_Orh_J = Nothing
+			_IndSubstPatrObra_Orh_J = Nothing
 		End Sub 
 
       Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter , _

@@ -438,6 +438,11 @@ Public MustInherit Class _ObraResponsavel
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_oresp_J = Nothing
+            Me._Obra_oresp_J = Nothing
+            Me._CodPes_oresp_J = Nothing
+            Me._CodCargo_oresp_J = Nothing
+            Me._RespPrincipal_oresp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( ByVal FromJoinClause as JoinClause, _

@@ -617,6 +617,13 @@ Public Class JoinClause
 
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _Empresa_obrs_J = Nothing
+        _Obra_obrs_J = Nothing
+        _ABLVagaLojista_obrs_J = Nothing
+        _DifDespesasEmpreendedor_obrs_J = Nothing
+        _PorcEmpreendedorFPP_obrs_J = Nothing
+        _PorcFundoReserva_obrs_J = Nothing
+        _MetodoCalcCRD_obrs_J = Nothing
     End Sub
 
     Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

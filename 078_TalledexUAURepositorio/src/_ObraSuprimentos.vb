@@ -1057,6 +1057,11 @@ Public MustInherit Class _ObraSuprimentos
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._ObsOCForn_obrSup_J = Nothing
+			Me._Empresa_obrSup_J = Nothing
+			Me._Obra_obrSup_J = Nothing
+			Me._RecalculaDataEnt_obrSup_J = Nothing
+			Me._HabilitarFollowUP_obrSup_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

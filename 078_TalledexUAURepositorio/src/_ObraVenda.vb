@@ -740,6 +740,10 @@ Public MustInherit Class _ObraVenda
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_obrv_J = Nothing
+            Me._Empresa_obrv_J = Nothing
+            Me._Obra_obrv_J = Nothing
+            Me._ContratoFinanciamento_obrv_J = Nothing
         End Sub
 
         ''' <summary>

@@ -376,6 +376,12 @@ Public MustInherit Class _ObraWorkflow
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumVcwf_owf_J = Nothing
+            Me._NumWorkflow_owf_J = Nothing
+            Me._Empresa_owf_J = Nothing
+            Me._Obra_owf_J = Nothing
+            Me._DataCad_owf_J = Nothing
+            Me._UsrCad_owf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

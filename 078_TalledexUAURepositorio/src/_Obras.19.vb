@@ -8,7 +8,7 @@ Partial Public MustInherit Class _Obras
 		''' Each JoinClause wraps one JoinParameter and every member below delegates to it, so two
 		''' clauses built on the same parameter share its result columns and join conditions. These
 		''' fields hold one join condition per column of the site table; each stays Nothing until
-		''' its property is first read and is then kept for the life of this instance.
+		''' its property is first read and is then kept until ClearJoinConditions resets it.
 		''' </summary>
 		Private _Cod_obr_J As Talledex.UAU.DAL.JoinCondition = nothing
 		Private _Fisc_obr_J As Talledex.UAU.DAL.JoinCondition = nothing
@@ -170,12 +170,120 @@ Partial Public MustInherit Class _Obras
 		End Sub
 
 		''' <summary>
-		''' This empties the parameter's condition collection only. The cached _J fields and
-		''' _tearOff are not reset, so a property read before the clear keeps returning the object
-		''' it cached.
+		''' This empties the parameter's condition collection and sets the cached _J fields back
+		''' to Nothing, so the next property read registers a new condition. _tearOff is not
+		''' reset.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_obr_J = Nothing
+			_Fisc_obr_J = Nothing
+			_Descr_obr_J = Nothing
+			_Ender_obr_J = Nothing
+			_Setor_obr_J = Nothing
+			_Cid_obr_J = Nothing
+			_Uf_obr_J = Nothing
+			_Cep_obr_J = Nothing
+			_Dtini_obr_J = Nothing
+			_Dtfim_obr_J = Nothing
+			_Status_obr_J = Nothing
+			_Fone_obr_J = Nothing
+			_Fax_obr_J = Nothing
+			_CodGrupo_obr_J = Nothing
+			_TipoObra_obr_J = Nothing
+			_FiscRec_obr_J = Nothing
+			_EnderEntr_obr_J = Nothing
+			_SetorEntr_obr_J = Nothing
+			_CidEntr_obr_J = Nothing
+			_UfEntr_obr_J = Nothing
+			_CepEntr_obr_J = Nothing
+			_TipoOC_obr_J = Nothing
+			_EmpPaga_obr_J = Nothing
+			_EmpFatura_obr_J = Nothing
+			_CodObrNet_obr_J = Nothing
+			_CodCentroCustoNet_obr_J = Nothing
+			_CodEnderEntregaNet_obr_J = Nothing
+			_CodRegiaoNet_obr_J = Nothing
+			_DataCad_obr_J = Nothing
+			_UsrCad_obr_J = Nothing
+			_DataAlt_obr_J = Nothing
+			_UsrAlt_obr_J = Nothing
+			_Anexos_obr_J = Nothing
+			_CarenciaAtraso_obr_J = Nothing
+			_Multa_obr_J = Nothing
+			_Juros_obr_J = Nothing
+			_JurosContrato_obr_J = Nothing
+			_CorrecaoAtr_obr_J = Nothing
+			_TipoUtilFis_Obr_J = Nothing
+			_TipoUtilFin_Obr_J = Nothing
+			_FoneEntr_obr_J = Nothing
+			_FaxEntr_obr_J = Nothing
+			_MesReplanejar_obr_J = Nothing
+			_ContaPlc_obr_J = Nothing
+			_ContaBanco_obr_J = Nothing
+			_NumeroBanco_obr_J = Nothing
+			_Carteira_obr_J = Nothing
+			_LotacaoFolha_obr_J = Nothing
+			_CEI_obr_J = Nothing
+			_NumCid_obr_J = Nothing
+			_NumCidEntr_obr_J = Nothing
+			_PorcTolEntrega_obr_J = Nothing
+			_ContaBancoPg_obr_J = Nothing
+			_NumeroBancoPg_obr_J = Nothing
+			_Empresa_obr_J = Nothing
+			_NumeroBancoAdm_obr_J = Nothing
+			_ContaBancoAdm_obr_J = Nothing
+			_CarteiraAdm_obr_J = Nothing
+			_ValidaFeriado_Obr_J = Nothing
+			_NumSet_obr_J = Nothing
+			_NumContEmpree_obr_J = Nothing
+			_NumEmpree_obr_J = Nothing
+			_ReajusteAnual_obr_J = Nothing
+			_DataLancamento_obr_J = Nothing
+			_NumCreci_obr_J = Nothing
+			_TipoCreci_obr_J = Nothing
+			_FimAnuncio_obr_J = Nothing
+			_DiaUtil_Obr_J = Nothing
+			_EmpresaIntermediadora_Obr_J = Nothing
+			_EmpSet_obr_J = Nothing
+			_CustoDesembolso_Obr_J = Nothing
+			_DDDFone_Obr_J = Nothing
+			_DDDFoneEntr_Obr_J = Nothing
+			_DDDFax_Obr_J = Nothing
+			_DDDFaxEnt_Obr_J = Nothing
+			_BoletoDetalhado_obr_J = Nothing
+			_PorcTxAdm_Obr_J = Nothing
+			_FecharMesAutomatico_obr_J = Nothing
+			_TipoCaucaoTxAdm_Obr_J = Nothing
+			_CaucaoTxAdm_Obr_J = Nothing
+			_ImpostosTxAdm_Obr_J = Nothing
+			_NumPcbObra_obr_J = Nothing
+			_NumPcbAdm_obr_J = Nothing
+			_NumPcbAvulso_obr_J = Nothing
+			_AtInat_obr_J = Nothing
+			_TipoTxAdm_Obr_J = Nothing
+			_ApropriarCustoDtPgto_Obr_J = Nothing
+			_ProcessoPago_Obr_J = Nothing
+			_NumeroBancoBI_obr_J = Nothing
+			_ContaBi_obr_J = Nothing
+			_PorcTotPrecoUnit_Obr_J = Nothing
+			_ApontSiAplic_obr_J = Nothing
+			_ControlaEstornoPL_obr_J = Nothing
+			_FiscFolha_obr_J = Nothing
+			_ParcCustaAdm_obr_J = Nothing
+			_ConvenioBancoPg_obr_J = Nothing
+			_ControlaValorLimite_obr_J = Nothing
+			_PorcInadimp_obr_J = Nothing
+			_ControleSolicitacao_obr_J = Nothing
+			_ObraTipoDepart_Obr_J = Nothing
+			_CodGrupoContabil_obr_J = Nothing
+			_ControlaServExterno_obr_J = Nothing
+			_MaxParcelamento_obr_J = Nothing
+			_ModalidadesCartao_obr_J = Nothing
+			_FiscControleFin_obr_J = Nothing
+			_CodPesObra_obr_J = Nothing
+			_PorcTotPrecoUnitReducao_Obr_J = Nothing
+			_NumPcbAvulsoPIX_obr_J = Nothing
 		End Sub
 
 		''' <summary>

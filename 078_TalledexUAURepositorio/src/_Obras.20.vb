@@ -412,8 +412,8 @@ Partial Public MustInherit Class _Obras
         End Property
 
         ''' <summary>
-        ''' Cached like the others. Once set, the field is never cleared here, so the same
-        ''' condition is returned for the life of this JoinClause.
+        ''' Cached like the others. Once set, the field is cleared only by
+        ''' ClearJoinConditions, so the same condition is returned until then.
         ''' </summary>
         Public ReadOnly Property NumSet_obr() As Talledex.UAU.DAL.JoinCondition
             Get

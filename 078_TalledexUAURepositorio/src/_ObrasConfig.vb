@@ -723,6 +723,10 @@ Partial Public MustInherit Class _ObrasConfig
 		Protected Sub ClearJoinConditions()
 	
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ocf_J = Nothing
+			Me._Empresa_ocf_J = Nothing
+			Me._Obra_ocf_J = Nothing
+			Me._AlterarParcialContAprov_ocf_J = Nothing
 
 		End Sub
 

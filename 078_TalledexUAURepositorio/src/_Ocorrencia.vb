@@ -862,6 +862,12 @@ Public MustInherit Class _Ocorrencia
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_oco_J = Nothing
+			Me._Descr_oco_J = Nothing
+			Me._CodCateg_oco_J = Nothing
+			Me._UsrCad_oco_J = Nothing
+			Me._DataCad_oco_J = Nothing
+			Me._AtInat_oco_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -722,6 +722,8 @@ Public MustInherit Class _OcorrenciaAutomaticaParcela
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumOca_oap_J = Nothing
+            Me._TipoPar_oap_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -286,6 +286,9 @@ Public MustInherit Class _OcorrenciaDiarioObra
 			
 			Protected sub ClearJoinConditions()
 				_JoinParameter.JoinConditions.Clear()
+				_NumOco_odo_J = Nothing
+				_NumDiario_odo_J = Nothing
+				_Motivo_odo_J = Nothing
 			End Sub
 			
 			Public function AddJoinCondition(ByVal FromJoinClause as JoinClause,ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as  Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

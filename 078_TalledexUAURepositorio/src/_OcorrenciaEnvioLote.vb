@@ -1482,6 +1482,15 @@ Public MustInherit Class _OcorrenciaEnvioLote
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumRecLot_ocEvLt_J = Nothing
+			Me._CodOcorrencia_ocEvLt_J = Nothing
+			Me._Descicao_ocEvLt_J = Nothing
+			Me._TipoOcorrencia_ocEvLt_J = Nothing
+			Me._Localizacao_ocEvLt_J = Nothing
+			Me._NumOcorrencia_ocEvLt_J = Nothing
+			Me._DtAlteracao_ocEvLt_J = Nothing
+			Me._UsrAlt_ocEvLt_J = Nothing
+			Me._OrigemOcorrencia_ocEvLt_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1303,6 +1303,15 @@ Public MustInherit Class _OcorrenciaEvento
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodEmp_ocEvt_J = Nothing
+            _CodEvento_ocEvt_J = Nothing
+            _NumOcorrencia_ocEvt_J = Nothing
+            _CodOcorrencia_ocEvt_J = Nothing
+            _Descicao_ocEvt_J = Nothing
+            _TipoOcorrencia_ocEvt_J = Nothing
+            _Localizacao_ocEvt_J = Nothing
+            _DtAlteracao_ocEvt_J = Nothing
+            _UsrAlt_ocEvt_J = Nothing
         End Sub
 
         ''' <summary>

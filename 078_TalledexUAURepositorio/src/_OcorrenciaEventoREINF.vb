@@ -1242,6 +1242,14 @@ Public MustInherit Class _OcorrenciaEventoREINF
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Num_oevtr_J = Nothing
+			_NumEvento_oevtr_J = Nothing
+			_CodOcorrencia_oevtr_J = Nothing
+			_Descricao_oevtr_J = Nothing
+			_TipoOcorrencia_oevtr_J = Nothing
+			_Localizacao_oevtr_J = Nothing
+			_DataCad_oevtr_J = Nothing
+			_UsrCad_oevtr_J = Nothing
 
 		End Sub
 

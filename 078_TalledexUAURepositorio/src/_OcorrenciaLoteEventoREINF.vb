@@ -1398,6 +1398,14 @@ End Class
 
         Protected Sub ClearJoinConditions()
              Me._joinparameter.JoinConditions.Clear()
+             Me._Num_oloevtr_J = Nothing
+             Me._NumLote_oloevtr_J = Nothing
+             Me._CodOcorrencia_oloevtr_J = Nothing
+             Me._Descricao_oloevtr_J = Nothing
+             Me._TipoOcorrencia_oloevtr_J = Nothing
+             Me._Localizacao_oloevtr_J = Nothing
+             Me._DataCad_oloevtr_J = Nothing
+             Me._UsrCad_oloevtr_J = Nothing
         End Sub
         ''' <summary>
         ''' Returns an existing condition when one is already registered under the computed

@@ -528,6 +528,10 @@ Public MustInherit Class _OcorrenciaRestVinc
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumOco_orv_J = Nothing
+			_NumOcr_orv_J = Nothing
+			_DataCad_orv_J = Nothing
+			_UsrCad_orv_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

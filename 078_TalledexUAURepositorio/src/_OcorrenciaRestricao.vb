@@ -857,6 +857,11 @@ Public MustInherit Class _OcorrenciaRestricao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ocr_J = Nothing
+            Me._Descr_ocr_J = Nothing
+            Me._RecDesp_ocr_J = Nothing
+            Me._DataCad_ocr_J = Nothing
+            Me._AtInat_ocr_J = Nothing
         End Sub
 
         <System.Runtime.InteropServices.ComVisible(False)>

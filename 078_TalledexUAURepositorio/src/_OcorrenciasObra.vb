@@ -669,6 +669,8 @@ _Descricao_ocob_W = Nothing
             ' Removes both alias-qualified and column-keyed conditions, since both are stored
             ' in the same collection.
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ocob_J = Nothing
+            Me._Descricao_ocob_J = Nothing
         End Sub
 
         ''' <summary>

@@ -2056,6 +2056,20 @@ Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodTerr_Of_J = Nothing
+            _Num_Of_J = Nothing
+            _CodOfertante_Of_J = Nothing
+            _ValorMetro_Of_J = Nothing
+            _Proposta_Of_J = Nothing
+            _Observacao_Of_J = Nothing
+            _Aprovado_Of_J = Nothing
+            _UsrCad_Of_J = Nothing
+            _DataCad_Of_J = Nothing
+            _UsrAlt_Of_J = Nothing
+            _DataAlt_Of_J = Nothing
+            _Anexos_Of_J = Nothing
+            _TipoProposta_Of_J = Nothing
+            _ValorProposta_Of_J = Nothing
         End Sub
 
 #Region "JoinCondition AddJoinCondition"

@@ -1122,6 +1122,12 @@ Public MustInherit Class _OrcaPlan
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_op_J = Nothing
+            _Prod_op_J = Nothing
+            _Contrato_op_J = Nothing
+            _NumPla_op_J = Nothing
+            _Sincronizado_op_J = Nothing
+            _VinculadoPlan_op_J = Nothing
 
         End Sub
 

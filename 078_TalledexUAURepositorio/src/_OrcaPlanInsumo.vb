@@ -488,10 +488,18 @@ Public MustInherit Class _OrcaPlanInsumo
 
         ''' <summary>
         ''' Removes every condition from the underlying join parameter. The conditions cached in
-        ''' this clause's properties still point to the removed objects until a new clause is built.
+        ''' this clause's properties are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_opi_J = Nothing
+            Me._NumOp_opi_J = Nothing
+            Me._NumCio_opi_J = Nothing
+            Me._NumPi_opi_J = Nothing
+            Me._TipoAtualizacao_opi_J = Nothing
+            Me._Peso_opi_J = Nothing
+            Me._Sincronizado_opi_J = Nothing
+            Me._ValorSincronizado_opi_J = Nothing
 
         End Sub
 

@@ -547,6 +547,11 @@ Public MustInherit Class _OrcaPlanInsumoVincMes
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_opiv_J = Nothing
+            Me._NumOpi_opiv_J = Nothing
+            Me._MesVinc_opiv_J = Nothing
+            Me._ValorVinc_opiv_J = Nothing
+            Me._DataAlt_opiv_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

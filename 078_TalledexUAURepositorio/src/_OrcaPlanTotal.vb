@@ -408,6 +408,11 @@ Public MustInherit Class _OrcaPlanTotal
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_opt_J = Nothing
+			Me._NumOp_opt_J = Nothing
+			Me._Empresa_opt_J = Nothing
+			Me._Obra_opt_J = Nothing
+			Me._IdPlt_opt_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -3900,6 +3900,37 @@ Public MustInherit Class _Orcamento
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_orc_J = Nothing
+			Me._Obra_orc_J = Nothing
+			Me._Cod_orc_J = Nothing
+			Me._Desc_orc_J = Nothing
+			Me._Data_orc_J = Nothing
+			Me._Quem_orc_J = Nothing
+			Me._CustoTot_orc_J = Nothing
+			Me._KR_orc_J = Nothing
+			Me._BDI_orc_J = Nothing
+			Me._DMT_orc_J = Nothing
+			Me._Qtde_orc_J = Nothing
+			Me._ProdEq_orc_J = Nothing
+			Me._CalcAut_orc_J = Nothing
+			Me._QtdeTot_orc_J = Nothing
+			Me._VisualKR_orc_J = Nothing
+			Me._SubTotal_orc_J = Nothing
+			Me._CoefProd_orc_J = Nothing
+			Me._SalarioBase_orc_J = Nothing
+			Me._CoefImprod_orc_J = Nothing
+			Me._PrecoImprod_orc_J = Nothing
+			Me._PrecoUnitProd_orc_J = Nothing
+			Me._Indexado_orc_J = Nothing
+			Me._Indice_orc_J = Nothing
+			Me._DataIndice_orc_J = Nothing
+			Me._Calculado_orc_J = Nothing
+			Me._CodPes_Orc_J = Nothing
+			Me._CalcBDIGeral_orc_J = Nothing
+			Me._Objeto_Orc_J = Nothing
+			Me._TipoFormatacao_orc_J = Nothing
+			Me._PeriodoCronograma_orc_J = Nothing
+			Me._ControleFisico_orc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -406,12 +406,47 @@ Partial Public MustInherit Class _OrdemCompra
         End sub
 
 		''' <summary>
-		''' Clears only the shared JoinConditions dictionary. The cached _*_J fields and the
-		''' tear-off keep their references. Afterwards the outer properties return their earlier
-		''' conditions without adding them back to JoinConditions.
+		''' Clears the shared JoinConditions dictionary and sets the cached _*_J fields back to
+		''' Nothing; the tear-off keeps its reference. Afterwards the outer properties register
+		''' new conditions in JoinConditions on their next read.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_Ocp_J = Nothing
+            Me._Obra_Ocp_J = Nothing
+            Me._NumeroOC_Ocp_J = Nothing
+            Me._CodForn_Ocp_J = Nothing
+            Me._DataGer_Ocp_J = Nothing
+            Me._Usuario_Ocp_J = Nothing
+            Me._ObsPag_Ocp_J = Nothing
+            Me._EndPag_Ocp_J = Nothing
+            Me._ObsEntreg_Ocp_J = Nothing
+            Me._EndEntr_Ocp_J = Nothing
+            Me._Contato_Ocp_J = Nothing
+            Me._Tipo_Ocp_J = Nothing
+            Me._EmpPaga_Ocp_J = Nothing
+            Me._EmpFatura_Ocp_J = Nothing
+            Me._Desc_Ocp_J = Nothing
+            Me._TipoPgto_Ocp_J = Nothing
+            Me._TemFrete_Ocp_J = Nothing
+            Me._TipoEndPag_Ocp_J = Nothing
+            Me._TipoEndEntr_Ocp_J = Nothing
+            Me._NumCot_Ocp_J = Nothing
+            Me._Origem_Ocp_J = Nothing
+            Me._Obs_Ocp_J = Nothing
+            Me._TransfCusto_Ocp_J = Nothing
+            Me._Anexos_Ocp_J = Nothing
+            Me._CasaDecQtde_Ocp_J = Nothing
+            Me._CasaDecPreco_Ocp_J = Nothing
+            Me._NumAc_Ocp_J = Nothing
+            Me._StatusEnvio_Ocp_J = Nothing
+            Me._DataEnvioEmail_Ocp_J = Nothing
+            Me._EMailFornecedor_Ocp_J = Nothing
+            Me._QuemConfReceb_Ocp_J = Nothing
+            Me._DataConfReceb_Ocp_J = Nothing
+            Me._QtdeDiasEntreg_Ocp_J = Nothing
+            Me._StatusConfForn_Ocp_J = Nothing
+            Me._ObsConfForn_Ocp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
@@ -448,8 +483,8 @@ Partial Public MustInherit Class _OrdemCompra
 
  		''' <summary>
  		''' Caches the tear-off's condition in a field on the first read. Later reads skip the
- 		''' dictionary lookup and keep returning this same instance, even if JoinConditions has
- 		''' since been cleared or replaced.
+ 		''' dictionary lookup and keep returning this same instance until ClearJoinConditions
+ 		''' resets the field, even if JoinConditions has since been changed in another way.
  		''' </summary>
  		Public ReadOnly Property Empresa_Ocp() As JoinCondition
 			Get

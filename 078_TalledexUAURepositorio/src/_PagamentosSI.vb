@@ -1492,6 +1492,20 @@ Public MustInherit Class _PagamentosSI
 
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Empresa_psi_J = Nothing
+				_Obra_psi_J = Nothing
+				_DataPgto_psi_J = Nothing
+				_Valor_psi_J = Nothing
+				_Ins_psi_J = Nothing
+				_PlMes_psi_J = Nothing
+				_Sequencia_psi_J = Nothing
+				_Acresc_psi_J = Nothing
+				_CodForn_psi_J = Nothing
+				_Banco_psi_J = Nothing
+				_Conta_psi_J = Nothing
+				_CategMovFin_psi_J = Nothing
+				_CodCont_psi_J = Nothing
+				_NumPedReq_psi_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

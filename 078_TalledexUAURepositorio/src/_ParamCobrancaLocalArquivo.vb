@@ -998,6 +998,11 @@ Public MustInherit Class _ParamCobrancaLocalArquivo
 		
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_pcla_J = Nothing
+		Me._NumPadraoCobranca_pcla_J = Nothing
+		Me._NumLocArqBancario_pcla_J = Nothing
+		Me._UsrCad_pcla_J = Nothing
+		Me._DataCad_pcla_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -940,6 +940,11 @@ Public MustInherit Class _ParamParcFin
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumParam_ppf_J = Nothing
+			_TipoCusta_ppf_J = Nothing
+			_DiaVencimento_ppf_J = Nothing
+			_Competencia_ppf_J = Nothing
+			_PadraoCobrancaObra_ppf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -926,6 +926,9 @@ Public MustInherit Class _ParamStatusCobExcluida
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumParam_psce_J = Nothing
+			_IdParamParcFin_psce_J = Nothing
+			_IdStatusCobranca_psce_J = Nothing
 		End Sub
 
 #End Region

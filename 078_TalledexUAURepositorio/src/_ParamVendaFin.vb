@@ -2014,6 +2014,25 @@ Public MustInherit Class _ParamVendaFin
 		End Sub
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumParam_pvf_J = Nothing
+			_Empresa_pvf_J = Nothing
+			_Obra_pvf_J = Nothing
+			_NumVend_pvf_J = Nothing
+			_CobrarMulta_pvf_J = Nothing
+			_CobrarJurosAtr_pvf_J = Nothing
+			_CobrarCorrecao_pvf_J = Nothing
+			_CobrarJurosProRataPrimeiroMes_pvf_J = Nothing
+			_CobrarJurosProRata_pvf_J = Nothing
+			_JurosParc_pvf_J = Nothing
+			_IdHistorico_pvf_J = Nothing
+			_AmortParc_pvf_J = Nothing
+			_BegEndParc_pvf_J = Nothing
+			_DtJurosComJuros_pvf_J = Nothing
+			_CarenciaAtraso_pvf_J = Nothing
+			_CarenciaAtrasoCorrecao_pvf_J = Nothing
+			_DtIdxParc_pvf_J = Nothing
+			_IdxReaj_pvf_J = Nothing
+			_PorcSegJuros_pvf_J = Nothing
 		End Sub
 
 'Add Join Conditions

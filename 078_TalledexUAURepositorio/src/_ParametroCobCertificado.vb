@@ -523,6 +523,15 @@ Public MustInherit Class _ParametroCobCertificado
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Codigo_pcc_J = Nothing
+			Me._EmprPcb_pcc_J = Nothing
+			Me._NumPcb_pcc_J = Nothing
+			Me._DataValidade_pcc_J = Nothing
+			Me._Certificado_pcc_J = Nothing
+			Me._Senha_pcc_J = Nothing
+			Me._Tipo_pcc_J = Nothing
+			Me._DataCad_pcc_J = Nothing
+			Me._UsrCad_pcc_J = Nothing
 		End Sub
 
 		''' <summary>

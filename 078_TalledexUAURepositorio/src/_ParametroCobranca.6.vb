@@ -50,6 +50,39 @@ Partial Public MustInherit Class _ParametroCobranca
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_pcb_J = Nothing
+            Me._Num_pcb_J = Nothing
+            Me._Anexos_pcb_J = Nothing
+            Me._Descr_pcb_J = Nothing
+            Me._NumeroBanco_pcb_J = Nothing
+            Me._ContaBanco_pcb_J = Nothing
+            Me._AtInat_pcb_J = Nothing
+            Me._BancoCbc_pcb_J = Nothing
+            Me._TipoCobrancaCbc_pcb_J = Nothing
+            Me._CarteiraCbc_pcb_J = Nothing
+            Me._UsrCad_pcb_J = Nothing
+            Me._DataCad_pcb_J = Nothing
+            Me._CobCompartilhada_pcb_J = Nothing
+            Me._Config01_pcb_J = Nothing
+            Me._Config02_pcb_J = Nothing
+            Me._Config03_pcb_J = Nothing
+            Me._Config04_pcb_J = Nothing
+            Me._Config05_pcb_J = Nothing
+            Me._Config06_pcb_J = Nothing
+            Me._Config07_pcb_J = Nothing
+            Me._Config08_pcb_J = Nothing
+            Me._GeraArqAux_pcb_J = Nothing
+            Me._ImprimirBoleto_pcb_J = Nothing
+            Me._NumMensMbl_pcb_J = Nothing
+            Me._NumMensImpMbl_pcb_J = Nothing
+            Me._EmpAlterRemessa_pcb_J = Nothing
+            Me._CedenteRemessa_pcb_J = Nothing
+            Me._Config09_pcb_J = Nothing
+            Me._Config10_pcb_J = Nothing
+            Me._Config11_pcb_J = Nothing
+            Me._Config12_pcb_J = Nothing
+            Me._UsarIntermediarioDigital_pcb_J = Nothing
+            Me._BoletoHibrido_pcb_J = Nothing
         End Sub
 
         ''' <summary>

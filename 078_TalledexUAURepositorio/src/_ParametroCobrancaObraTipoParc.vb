@@ -1000,11 +1000,17 @@ End Class
 	End Sub
 
 	''' <summary>
-	''' Clearing the conditions leaves the cached properties on this clause pointing at
-	''' conditions that are no longer in the list.
+	''' Clearing the conditions also resets the cached properties on this clause, so
+	''' their next read registers a new condition.
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_TipoParc_pot_J = Nothing
+		_Empresa_pot_J = Nothing
+		_Obra_pot_J = Nothing
+		_NumPcb_pot_J = Nothing
+		_UsrCad_pot_J = Nothing
+		_DataCad_pot_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1809,6 +1809,23 @@ Public MustInherit Class _ParametroFolha
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_parF_J = Nothing
+            _DescIRDep_parF_J = Nothing
+            _IsencaoIR_parF_J = Nothing
+            _AbonoSal_parF_J = Nothing
+            _PisoAbono_parF_J = Nothing
+            _MenorNota_parF_J = Nothing
+            _PisoSal_parF_J = Nothing
+            _SalFamMin_parF_J = Nothing
+            _BaseFamMin_parF_J = Nothing
+            _SalFamMax_parF_J = Nothing
+            _BaseFamMax_parF_J = Nothing
+            _TipoBaseIrrf_ParF_J = Nothing
+            _Anexos_parF_J = Nothing
+            _IndFeriasDifRescisao_parF_J = Nothing
+            _FeriasSequencia_ParF_J = Nothing
+            _DiasAfastPerdaFerias_parF_J = Nothing
+            _VersaoESocial_parF_J = Nothing
         End Sub
 
 #Region "JoinParameter TearOff's"

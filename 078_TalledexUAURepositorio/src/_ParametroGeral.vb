@@ -1114,6 +1114,14 @@ Public MustInherit Class _ParametroGeral
 	
 		Protected Sub ClearJoinConditions()
 		  Me._joinparameter.JoinConditions.Clear()
+		  Me._NumCons_pgr_J = Nothing
+		  Me._Parametro_pgr_J = Nothing
+		  Me._Tipo_pgr_J = Nothing
+		  Me._Descr_pgr_J = Nothing
+		  Me._IntExtCons_pgr_J = Nothing
+		  Me._ConsParam_pgr_J = Nothing
+		  Me._Restrito_pgr_J = Nothing
+		  Me._MultiSelecao_pgr_J = Nothing
 		End Sub
 	
 		''' <summary>

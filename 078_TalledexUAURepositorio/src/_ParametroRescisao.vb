@@ -1045,6 +1045,27 @@ Public MustInherit Class _ParametroRescisao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumCapRH_pRes_J = Nothing
+            Me._Num_pRes_J = Nothing
+            Me._RemuneracaoComMedia_pRes_J = Nothing
+            Me._AvisoPrevioTempoServ_pRes_J = Nothing
+            Me._MediasSeparadas_pRes_J = Nothing
+            Me._DescontaFaltasFerias_pRes_J = Nothing
+            Me._DescontaFaltasDecTerc_pRes_J = Nothing
+            Me._CulpaReciproca_pRes_J = Nothing
+            Me._PorcCulpaReciproca_pRes_J = Nothing
+            Me._SemValor_pRes_J = Nothing
+            Me._AvisoPrevioSemMedias_pRes_J = Nothing
+            Me._MultaIdeniza_pRes_J = Nothing
+            Me._DataDispensaAviso_pRes_J = Nothing
+            Me._MediasDsrSeparada_pRes_J = Nothing
+            Me._AvisoPrevioDescIndeniza_pRes_J = Nothing
+            Me._SabadoDiaUtil_pRes_J = Nothing
+            Me._ParamDataAvisoSind_pRes_J = Nothing
+            Me._ValorMediasAvisoPrevio_pRes_J = Nothing
+            Me._QtdeMesesAvisoPrevio_pRes_J = Nothing
+            Me._MediasAvisoPrevioSeparado_pRes_J = Nothing
+            Me._MotDesligamento_pRes_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -998,6 +998,14 @@ Public MustInherit Class _ParametrosProjContrato
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_parcont_J = Nothing
+            _CodCont_parcont_J = Nothing
+            _DataIniMed_parcont_J = Nothing
+            _NumMed_parcont_J = Nothing
+            _TipoVencMed_parcont_J = Nothing
+            _NumPgto_parcont_J = Nothing
+            _TipoVencPgto_parcont_J = Nothing
+            _NumDiasPgto_parcont_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

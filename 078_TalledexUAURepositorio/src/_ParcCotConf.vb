@@ -679,6 +679,15 @@ Public MustInherit Class _ParcCotConf
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_parc_J = Nothing
+            Me._ObraCot_parc_J = Nothing
+            Me._NumCot_parc_J = Nothing
+            Me._NumSimu_parc_J = Nothing
+            Me._CodForn_parc_J = Nothing
+            Me._Parcela_parc_J = Nothing
+            Me._Dtvenc_parc_J = Nothing
+            Me._ValorVenc_parc_J = Nothing
+            Me._NumEnt_parc_J = Nothing
         End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

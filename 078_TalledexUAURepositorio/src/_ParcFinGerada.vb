@@ -1936,6 +1936,20 @@ Public MustInherit Class _ParcFinGerada
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_pfg_J = Nothing
+			_Obra_pfg_J = Nothing
+			_NumVend_pfg_J = Nothing
+			_NumParc_pfg_J = Nothing
+			_NumParcGer_pfg_J = Nothing
+			_Tipo_pfg_J = Nothing
+			_Competencia_pfg_J = Nothing
+			_DataVcto_pfg_J = Nothing
+			_ValorParc_pfg_J = Nothing
+			_ValorFinAtual_pfg_J = Nothing
+			_DataCad_pfg_J = Nothing
+			_DataCalc_pfg_J = Nothing
+			_IdParamVendaFin_pfg_J = Nothing
+			_UsrCad_pfg_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, Byval ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1073,6 +1073,12 @@ End	Sub
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_pdda_J = Nothing
+			_IdTdda_pdda_J = Nothing
+			_Empresa_pdda_J = Nothing
+			_Obra_pdda_J = Nothing
+			_NumProc_pdda_J = Nothing
+			_NumParc_pdda_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

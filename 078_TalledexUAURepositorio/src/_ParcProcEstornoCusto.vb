@@ -1504,6 +1504,14 @@ Public MustInherit Class _ParcProcEstornoCusto
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCont_pest_J = Nothing
+			_NumParc_pest_J = Nothing
+			_ValorParc_pest_J = Nothing
+			_ChqNome_pest_J = Nothing
+			_AcrescParc_pest_J = Nothing
+			_DescParc_pest_J = Nothing
+			_DtVencParc_pest_J = Nothing
+			_DtPagParc_pest_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

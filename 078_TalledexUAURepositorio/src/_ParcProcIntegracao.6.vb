@@ -575,14 +575,46 @@ Partial Public MustInherit Class _ParcProcIntegracao
         End Sub
 
         ''' <summary>
-        ''' Only the JoinParameter's collection is emptied. The cached _J fields keep their
-        ''' conditions, so after this call the cached properties still return conditions that
-        ''' are no longer in the collection. AddJoinCondition, which checks the collection,
-        ''' would then create new ones.
+        ''' Empties the JoinParameter's collection and sets the cached _J fields back to
+        ''' Nothing, so after this call the properties register new conditions on their next
+        ''' read. AddJoinCondition, which checks the collection, also creates new ones.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             ' Delegate this call to the inner JoinParameter
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_Proc_J = Nothing
+            Me._Num_Proc_J = Nothing
+            Me._Obra_Proc_J = Nothing
+            Me._NumParc_Proc_J = Nothing
+            Me._DtVencParc_Proc_J = Nothing
+            Me._DtPagParc_Proc_J = Nothing
+            Me._ValorParc_Proc_J = Nothing
+            Me._ProvParc_Proc_J = Nothing
+            Me._ChqNome_Proc_J = Nothing
+            Me._AcrescParc_Proc_J = Nothing
+            Me._DescParc_Proc_J = Nothing
+            Me._ObsPag_Proc_J = Nothing
+            Me._ObsEntreg_Proc_J = Nothing
+            Me._ObraFisc_Proc_J = Nothing
+            Me._EndEntr_Proc_J = Nothing
+            Me._EndPag_Proc_J = Nothing
+            Me._HistLanc_Proc_J = Nothing
+            Me._CategMovFin_Proc_J = Nothing
+            Me._HistLancPago_Proc_J = Nothing
+            Me._UsrConfDt_Proc_J = Nothing
+            Me._UsrConfVl_Proc_J = Nothing
+            Me._UsrConfQdade_Proc_J = Nothing
+            Me._Banco_Proc_J = Nothing
+            Me._Conta_Proc_J = Nothing
+            Me._TipoChq_Proc_J = Nothing
+            Me._EspecieDoc_proc_J = Nothing
+            Me._FormaPgto_proc_J = Nothing
+            Me._TipoPgto_proc_J = Nothing
+            Me._CodigoBarra_proc_J = Nothing
+            Me._ConvenioConta_Proc_J = Nothing
+            Me._CodPesNovoBeneficiario_proc_J = Nothing
+            Me._PixCopiaCola_proc_J = Nothing
+            Me._PixTxid_proc_J = Nothing
         End Sub
 
         ''' <summary>
@@ -636,8 +668,8 @@ Partial Public MustInherit Class _ParcProcIntegracao
 
         ''' <summary>
         ''' The first read takes the condition from TearOff and caches it in the _J field. Later
-        ''' reads return that same instance for the life of this JoinClause, because nothing
-        ''' shown resets the field.
+        ''' reads return that same instance until ClearJoinConditions sets the field back to
+        ''' Nothing.
         ''' </summary>
         Public ReadOnly Property Empresa_Proc() As Talledex.UAU.DAL.JoinCondition
             Get

@@ -658,6 +658,19 @@ Public MustInherit Class _ParcProcMedicao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_Proc_J = Nothing
+            _Contrato_Proc_J = Nothing
+            _CodMed_Proc_J = Nothing
+            _Num_Proc_J = Nothing
+            _NumParc_Proc_J = Nothing
+            _DtVencParc_Proc_J = Nothing
+            _DtPagParc_Proc_J = Nothing
+            _ChqNome_Proc_J = Nothing
+            _ValorParc_Proc_J = Nothing
+            _AcrescParc_Proc_J = Nothing
+            _DescParc_Proc_J = Nothing
+            _Status_proc_J = Nothing
+            _Tipo_proc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

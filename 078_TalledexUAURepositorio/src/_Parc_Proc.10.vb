@@ -425,12 +425,66 @@ Partial Public MustInherit Class _Parc_Proc
 		End Sub
 
 		''' <summary>
-		''' Only the JoinConditions collection is emptied. The conditions cached in the _..._J
-		''' fields and the TearOff object are kept. A property read before the clear keeps returning
-		''' the condition it cached earlier.
+		''' The JoinConditions collection is emptied and the _..._J fields are set back to Nothing;
+		''' the TearOff object is kept. A property read after the clear registers a new condition.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_proc_J = Nothing
+			Me._Obra_Proc_J = Nothing
+			Me._Num_Proc_J = Nothing
+			Me._NumParc_Proc_J = Nothing
+			Me._DtVencParc_Proc_J = Nothing
+			Me._DtPagParc_Proc_J = Nothing
+			Me._ValorParc_Proc_J = Nothing
+			Me._ProvParc_Proc_J = Nothing
+			Me._VlDocFisc_Proc_J = Nothing
+			Me._StatusParc_proc_J = Nothing
+			Me._BanContParc_proc_J = Nothing
+			Me._Conta_Proc_J = Nothing
+			Me._TipopagParc_proc_J = Nothing
+			Me._PrioParc_Proc_J = Nothing
+			Me._UsrConfDt_Proc_J = Nothing
+			Me._UsrConfVl_Proc_J = Nothing
+			Me._UsrConfQdade_Proc_J = Nothing
+			Me._UsrConfEmiss_Proc_J = Nothing
+			Me._Conf_Proc_J = Nothing
+			Me._ConfEmissao_Proc_J = Nothing
+			Me._TipoChq_Proc_J = Nothing
+			Me._ChqNome_Proc_J = Nothing
+			Me._AcrescParc_Proc_J = Nothing
+			Me._DescParc_Proc_J = Nothing
+			Me._DocEntreg_Proc_J = Nothing
+			Me._DataConfDt_Proc_J = Nothing
+			Me._DataConfVl_Proc_J = Nothing
+			Me._DataConfQdade_Proc_J = Nothing
+			Me._CodigoBarra_Proc_J = Nothing
+			Me._StatusBoleto_Proc_J = Nothing
+			Me._Grupo_Proc_J = Nothing
+			Me._DocFiscal_Proc_J = Nothing
+			Me._ObsPag_Proc_J = Nothing
+			Me._ObsEntreg_Proc_J = Nothing
+			Me._DtDocFisc_Proc_J = Nothing
+			Me._DtEnvio_Proc_J = Nothing
+			Me._AgCedente_Proc_J = Nothing
+			Me._CodigoCedente_Proc_J = Nothing
+			Me._NossoNumero_Proc_J = Nothing
+			Me._ObraFisc_Proc_J = Nothing
+			Me._EndEntr_Proc_J = Nothing
+			Me._EndPag_Proc_J = Nothing
+			Me._NumReg_Proc_J = Nothing
+			Me._HistLanc_Proc_J = Nothing
+			Me._CategMovFin_Proc_J = Nothing
+			Me._HistLancPago_Proc_J = Nothing
+			Me._ConvenioConta_Proc_J = Nothing
+			Me._DataAprovEmissao_proc_J = Nothing
+			Me._UsrAprovEmissao_proc_J = Nothing
+			Me._DataInicioCorrecao_Proc_J = Nothing
+			Me._IndiceReajuste_proc_J = Nothing
+			Me._EnviadoComoRiscoSacado_proc_J = Nothing
+			Me._CodPesNovoBeneficiario_proc_J = Nothing
+			Me._PixCopiaCola_Proc_J = Nothing
+			Me._PixTxid_Proc_J = Nothing
 		End Sub
 
 		''' <summary>
@@ -486,7 +540,7 @@ Partial Public MustInherit Class _Parc_Proc
 	
 		''' <summary>
 		''' Same lazy cache as Empresa_proc. The first read decides the value this JoinClause
-		''' returns for its lifetime.
+		''' returns until ClearJoinConditions.
 		''' </summary>
 		Public ReadOnly Property Obra_Proc() As Talledex.UAU.DAL.JoinCondition
 			Get
@@ -634,7 +688,7 @@ Partial Public MustInherit Class _Parc_Proc
 
 		''' <summary>
 		''' There is one cache slot per column, filled by the matching property on first read. This
-		''' class never resets them, not even in ClearJoinConditions.
+		''' class resets them only in ClearJoinConditions.
 		''' </summary>
 		Private _Empresa_proc_J As Talledex.UAU.DAL.JoinCondition = Nothing
 		Private _Obra_Proc_J As Talledex.UAU.DAL.JoinCondition = Nothing

@@ -1078,6 +1078,14 @@ Public MustInherit Class _ParcelaClientesCobranca
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Id_pcc_J = Nothing
+			_Empresa_pcc_J = Nothing
+			_Obra_pcc_J = Nothing
+			_NumVend_pcc_J = Nothing
+			_NumParc_pcc_J = Nothing
+			_NumParcGer_pcc_J = Nothing
+			_TipoParc_pcc_J = Nothing
+			_Cliente_pcc_J = Nothing
 
 		End Sub
 

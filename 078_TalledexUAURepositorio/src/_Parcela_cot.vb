@@ -1313,6 +1313,14 @@ Public MustInherit Class _Parcela_cot
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_parc_J = Nothing
+            Me._NumCot_parc_J = Nothing
+            Me._CondPag_parc_J = Nothing
+            Me._CodForn_parc_J = Nothing
+            Me._Parcela_parc_J = Nothing
+            Me._Dtvenc_parc_J = Nothing
+            Me._Valorvenc_parc_J = Nothing
+            Me._NumEnt_parc_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1983,11 +1983,28 @@ Public MustInherit Class _Parcelas
 			End Sub
 	
 			''' <summary>
-			''' Clearing the conditions does not reset the _J fields, so the cached properties of
-			''' this wrapper keep returning the conditions they already held.
+			''' Clearing the conditions also resets the _J fields, so the properties of this
+			''' wrapper register new conditions on their next read.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Tipo_par_J = Nothing
+				_Descricao_par_J = Nothing
+				_AtInat_par_J = Nothing
+				_DataCad_par_J = Nothing
+				_TipoPara_par_J = Nothing
+				_UsrCad_par_J = Nothing
+				_CategParc_par_J = Nothing
+				_ForaIRPF_par_J = Nothing
+				_DesconsiderarNoDescQuitacao_par_J = Nothing
+				_DesconsiderarNoEnvioPorEmail_par_J = Nothing
+				_DesconsiderarNoRateioCobranca_par_J = Nothing
+				_CategMovFin_par_J = Nothing
+				_Financiamento_par_J = Nothing
+				_Cap_par_J = Nothing
+				_TipoSerie_par_J = Nothing
+				_AplicarCurvaObra_par_J = Nothing
+				_TipoNovaParcelaParcial_par_J = Nothing
 			End Sub
 	
 			Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

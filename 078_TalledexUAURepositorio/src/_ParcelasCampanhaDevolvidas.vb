@@ -653,6 +653,15 @@ Public MustInherit Class _ParcelasCampanhaDevolvidas
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._ID_pcd_J = Nothing
+            Me._Empresa_pcd_J = Nothing
+            Me._Obra_pcd_J = Nothing
+            Me._NumVend_pcd_J = Nothing
+            Me._NumParc_pcd_J = Nothing
+            Me._NumParcGer_pcd_J = Nothing
+            Me._Tipo_pcd_J = Nothing
+            Me._NumCd_pcd_J = Nothing
+            Me._Grupo_pcd_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

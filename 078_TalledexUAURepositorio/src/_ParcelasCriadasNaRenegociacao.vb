@@ -583,6 +583,17 @@ Public MustInherit Class _ParcelasCriadasNaRenegociacao
         ''' <remarks></remarks>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_pcr_J = Nothing
+            _Empresa_pcr_J = Nothing
+            _Obra_pcr_J = Nothing
+            _NumVend_pcr_J = Nothing
+            _Tipo_pcr_J = Nothing
+            _NumParc_pcr_J = Nothing
+            _NumParcGer_pcr_J = Nothing
+            _NumVhist_pcr_J = Nothing
+            _TipoOrigem_pcr_J = Nothing
+            _NumParcOrigem_pcr_J = Nothing
+            _NumParcGerOrigem_pcr_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1531,10 +1531,23 @@ Public MustInherit Class _ParcelasRelacionadas
 
         ''' <summary>
         ''' Empties the condition dictionary of the underlying JoinParameter. Conditions cached
-        ''' in this JoinClause's fields are not cleared by it.
+        ''' in this JoinClause's fields are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _ID_prp_J = Nothing
+            _IDrap_prp_J = Nothing
+            _Banco_prp_J = Nothing
+            _SeuNumero_prp_J = Nothing
+            _Empresa_prp_J = Nothing
+            _Obra_prp_J = Nothing
+            _NumVendProp_prp_J = Nothing
+            _NumParc_prp_J = Nothing
+            _NumParcGer_prp_J = Nothing
+            _TipoParc_prp_J = Nothing
+            _TipoContrato_prp_J = Nothing
+            _TipoOperacao_prp_J = Nothing
+            _Observacao_prp_J = Nothing
         End Sub
 
         ''' <summary>

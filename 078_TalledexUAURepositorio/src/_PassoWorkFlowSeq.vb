@@ -1099,6 +1099,12 @@ Public MustInherit Class _PassoWorkFlowSeq
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumPasso_pwfs_J = Nothing
+            Me._NumWorkflow_pwfs_J = Nothing
+            Me._NumVcwf_pwfs_J = Nothing
+            Me._Num_pwfs_J = Nothing
+            Me._NumSeq_pwfs_J = Nothing
+            Me._Caminho_pwfs_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1608,11 +1608,25 @@ Public MustInherit Class _PassoWorkflow
         End Sub
 
         ''' <summary>
-        ''' Removes the conditions from the JoinParameter only; the cached condition fields of this
-        ''' wrapper keep their references.
+        ''' Removes the conditions from the JoinParameter and sets the cached condition fields of
+        ''' this wrapper back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumVcwf_pwf_J = Nothing
+            Me._NumWorkflow_pwf_J = Nothing
+            Me._NumPasso_pwf_J = Nothing
+            Me._UsrResp_pwf_J = Nothing
+            Me._Obs_pwf_J = Nothing
+            Me._ComEmail_pwf_J = Nothing
+            Me._TempoTermino_pwf_J = Nothing
+            Me._UsrCad_pwf_J = Nothing
+            Me._DataCad_pwf_J = Nothing
+            Me._Decisao_pwf_J = Nothing
+            Me._VisivelUAUweb_pwf_J = Nothing
+            Me._ObsCliente_pwf_J = Nothing
+            Me._Identificador_pwf_J = Nothing
+            Me._MultiplaResposta_pwf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

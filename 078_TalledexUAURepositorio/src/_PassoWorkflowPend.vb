@@ -1975,6 +1975,20 @@ Me.MultiplaResposta_pwfp = objPassoWorkflowPendInfo.MultiplaResposta_pwfp
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumVtwf_pwfp_J = Nothing
+            Me._NumPasso_pwfp_J = Nothing
+            Me._UsrResp_pwfp_J = Nothing
+            Me._Obs_pwfp_J = Nothing
+            Me._ComEmail_pwfp_J = Nothing
+            Me._TempoTermino_pwfp_J = Nothing
+            Me._Decisao_pwfp_J = Nothing
+            Me._QuemRPen_pwfp_J = Nothing
+            Me._QdoLPen_pwfp_J = Nothing
+            Me._NumPen_pwfp_J = Nothing
+            Me._VisivelUAUweb_pwfp_J = Nothing
+            Me._ObsCliente_pwfp_J = Nothing
+            Me._Identificador_pwfp_J = Nothing
+            Me._MultiplaResposta_pwfp_J = Nothing
         End Sub
         
         Public Function AddJoinCondition( ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

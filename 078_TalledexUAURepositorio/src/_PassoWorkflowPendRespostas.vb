@@ -1162,11 +1162,18 @@ Public MustInherit Class _PassoWorkflowPendRespostas
         End Sub
 
         ''' <summary>
-        ''' Only the JoinParameter's dictionary is cleared. The _J fields of this wrapper keep
-        ''' pointing at the earlier conditions.
+        ''' The JoinParameter's dictionary is cleared and the _J fields of this wrapper are
+        ''' set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumResp_pwpr_J = Nothing
+            Me._NumVtwf_pwpr_J = Nothing
+            Me._NumPasso_pwpr_J = Nothing
+            Me._TipoResp_pwpr_J = Nothing
+            Me._DescrResp_pwpr_J = Nothing
+            Me._CadCateg_pwpr_J = Nothing
+            Me._CategVinculada_pwpr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.equal) As JoinCondition

@@ -1311,12 +1311,20 @@ Public MustInherit Class _PassoWorkflowRespostas
             Me._joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' Removes every condition from the wrapped JoinParameter. Conditions already cached on
-        ''' this wrapper's properties remain referenced here even though they are no longer in
-        ''' the join.
+        ''' Removes every condition from the wrapped JoinParameter. Conditions cached on this
+        ''' wrapper's properties are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumVcwf_pwr_J = Nothing
+            Me._NumWorkflow_pwr_J = Nothing
+            Me._NumPasso_pwr_J = Nothing
+            Me._NumResp_pwr_J = Nothing
+            Me._TipoResp_pwr_J = Nothing
+            Me._CodCateg_pwr_J = Nothing
+            Me._CategVinculada_pwr_J = Nothing
+            Me._DataCad_pwr_J = Nothing
+            Me._UsrCad_pwr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

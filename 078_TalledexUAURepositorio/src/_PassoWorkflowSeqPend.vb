@@ -857,6 +857,11 @@ Public MustInherit Class _PassoWorkflowSeqPend
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumVtwf_pwsp_J = Nothing
+			Me._NumPasso_pwsp_J = Nothing
+			Me._Num_pwsp_J = Nothing
+			Me._NumSeq_pwsp_J = Nothing
+			Me._Caminho_pwsp_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition( ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter,  Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -1491,6 +1491,13 @@ End Class
 	
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear
+		Me._NumPasta_pec_J = Nothing
+		Me._TipoPasta_pec_J = Nothing
+		Me._NumEtc_pec_J = Nothing
+		Me._UsrCad_pec_J = Nothing
+		Me._DataCad_pec_J = Nothing
+		Me._IntExtEstrut_pec_J = Nothing
+		Me._IntExtPasta_pec_J = Nothing
 	End Sub
 	
 	''' <summary>

@@ -685,6 +685,15 @@ Public MustInherit Class _PastasConsulta
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_pst_J = Nothing
+            _Tipo_pst_J = Nothing
+            _NumPastaPai_pst_J = Nothing
+            _TipoPastaPai_pst_J = Nothing
+            _Descr_pst_J = Nothing
+            _UsrCad_pst_J = Nothing
+            _DataCad_pst_J = Nothing
+            _IntExt_pst_J = Nothing
+            _IntExtPastaPai_pst_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -674,6 +674,11 @@ ByVal IntExt_pcg As Byte) As Boolean
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_pcg_J = Nothing
+            Me._Descr_pcg_J = Nothing
+            Me._UsrCad_pcg_J = Nothing
+            Me._DataCad_pcg_J = Nothing
+            Me._IntExt_pcg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

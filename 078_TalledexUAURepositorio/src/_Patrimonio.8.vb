@@ -252,13 +252,55 @@ Partial Public MustInherit Class _Patrimonio
             _joinparameter.ClearResultColumnFromJoinedTable()
         End Sub
         ''' <summary>
-        ''' Only the shared collection is emptied; the per-column fields of this class keep
-        ''' whatever they already hold. Properties read before the clear keep returning the
-        ''' conditions obtained then. TearOff, which looks only at the collection, creates new
-        ''' ones.
+        ''' The shared collection is emptied and the per-column fields of this class are set
+        ''' back to Nothing, so properties read after the clear go through TearOff, which
+        ''' looks only at the collection and creates new ones.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Pat_J = Nothing
+            _Empresa_Pat_J = Nothing
+            _Obra_Pat_J = Nothing
+            _NumProc_Pat_J = Nothing
+            _CodIns_Pat_J = Nothing
+            _CodPat_Pat_J = Nothing
+            _DataAquis_Pat_J = Nothing
+            _PrecoLoc_Pat_J = Nothing
+            _CodDeprec_Pat_J = Nothing
+            _TempoMinLoc_Pat_J = Nothing
+            _Status_Pat_J = Nothing
+            _Anexos_Pat_J = Nothing
+            _UsrFurt_Pat_J = Nothing
+            _DataCadFurt_Pat_J = Nothing
+            _ObsFurt_Pat_J = Nothing
+            _CodMarca_Pat_J = Nothing
+            _CapDep_Pat_J = Nothing
+            _DataVenda_Pat_J = Nothing
+            _DataDescarte_Pat_J = Nothing
+            _UsrVenda_Pat_J = Nothing
+            _UsrDescarte_Pat_J = Nothing
+            _CodLocArm_Pat_J = Nothing
+            _Complemento_Pat_J = Nothing
+            _CodEstCons_Pat_J = Nothing
+            _ValPrecoUnit_Pat_J = Nothing
+            _CapFinal_Pat_J = Nothing
+            _IndUtilizacaoBem_pat_J = Nothing
+            _PrecoLocImprodutivo_Pat_J = Nothing
+            _NumVen_Pat_J = Nothing
+            _ValorVen_Pat_J = Nothing
+            _DataAlt_Pat_J = Nothing
+            _UsrAlt_Pat_J = Nothing
+            _AprovDesap_Pat_J = Nothing
+            _DataAprov_Pat_J = Nothing
+            _UsrAprov_Pat_J = Nothing
+            _Peso_Pat_J = Nothing
+            _Altura_Pat_J = Nothing
+            _Largura_Pat_J = Nothing
+            _Depreciar_Pat_J = Nothing
+            _NumMscPlc_Pat_J = Nothing
+            _AnoPlc_Pat_J = Nothing
+            _ContaPlc_Pat_J = Nothing
+            _ItemEssencial_pat_J = Nothing
         End Sub
         ''' <summary>
         ''' Get-or-create by key, and the key alone decides reuse. If a condition already exists
@@ -301,8 +343,8 @@ Partial Public MustInherit Class _Patrimonio
         ''' </summary>
         Public ReadOnly Property Num_Pat() As JoinCondition
             Get
-                ' The field is only ever filled, never cleared, within this class, so once set
-                ' it survives ClearJoinConditions.
+                ' The field is filled here and cleared only by ClearJoinConditions, so the
+                ' next read after a clear takes a fresh condition.
                 If _Num_Pat_J Is Nothing Then
                     _Num_Pat_J = TearOff.Num_Pat
                 End If

@@ -1423,6 +1423,21 @@ Public Class JoinClause
     ''' </summary>
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _DataInicio_PatDep_J = Nothing
+        _NumPat_PatDep_J = Nothing
+        _DataTermino_PatDep_J = Nothing
+        _Valor_PatDep_J = Nothing
+        _ValorManut_PatDep_J = Nothing
+        _ValorTotal_PatDep_J = Nothing
+        _NumMnt_PatDep_J = Nothing
+        _UsrCad_PatDep_J = Nothing
+        _DataCad_PatDep_J = Nothing
+        _UsrAlt_PatDep_J = Nothing
+        _DataAlt_PatDep_J = Nothing
+        _Observacao_PatDep_J = Nothing
+        _Anexos_PatDep_J = Nothing
+        _Taxa_PatDep_J = Nothing
+        _Prazo_PatDep_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1424,6 +1424,16 @@ End Property
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_phs_J = Nothing
+            _Empresa_phs_J = Nothing
+            _Obra_phs_J = Nothing
+            _NumPat_phs_J = Nothing
+            _Item_phs_J = Nothing
+            _Contrato_phs_J = Nothing
+            _Produto_phs_J = Nothing
+            _Serv_phs_J = Nothing
+            _Data_phs_J = Nothing
+            _Horas_phs_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As _PatrimonioHorasServ.JoinClause _

@@ -1427,11 +1427,22 @@ End Sub
            End Sub
 
            ''' <summary>
-           ''' Clears only the stored conditions. The _J caches of this wrapper still hold the old
-           ''' objects.
+           ''' Clears the stored conditions and sets the _J caches of this wrapper back to
+           ''' Nothing.
            ''' </summary>
            Protected Sub ClearJoinConditions()
                Me._joinparameter.JoinConditions.Clear()
+               Me._Empresa_ped_J = Nothing
+               Me._Obra_ped_J = Nothing
+               Me._Cod_ped_J = Nothing
+               Me._DtPedido_ped_J = Nothing
+               Me._Quem_ped_J = Nothing
+               Me._Tipo_ped_J = Nothing
+               Me._ObsPedido_ped_J = Nothing
+               Me._Anexos_ped_J = Nothing
+               Me._CasaDecQtde_Ped_J = Nothing
+               Me._CasaDecPreco_Ped_J = Nothing
+               Me._Origem_ped_J = Nothing
 
            End Sub
 

@@ -2448,6 +2448,33 @@ Public MustInherit Class _PedidosRecebimento
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_pr_J = Nothing
+            Me._Empresa_pr_J = Nothing
+            Me._Obra_pr_J = Nothing
+            Me._NumVend_pr_J = Nothing
+            Me._NumParc_pr_J = Nothing
+            Me._Tipo_pr_J = Nothing
+            Me._NumParcGer_pr_J = Nothing
+            Me._DataCalculo_pr_J = Nothing
+            Me._ValorReajustado_pr_J = Nothing
+            Me._DataVenc_pr_J = Nothing
+            Me._NumPedido_pr_J = Nothing
+            Me._Status_pr_J = Nothing
+            Me._NumProduto_pr_J = Nothing
+            Me._Referencia_pr_J = Nothing
+            Me._Modalidade_pr_J = Nothing
+            Me._MaxParcelamento_pr_J = Nothing
+            Me._Adquirente_pr_J = Nothing
+            Me._DataCad_pr_J = Nothing
+            Me._UsrCad_pr_J = Nothing
+            Me._DataCancel_pr_J = Nothing
+            Me._UsrCancel_pr_J = Nothing
+            Me._NumEst_pr_J = Nothing
+            Me._ValorDesc_pr_J = Nothing
+            Me._PartePac_pr_J = Nothing
+            Me._Antecipacao_pr_J = Nothing
+            Me._Origem_pr_J = Nothing
+            Me._ValorTot_pr_J = Nothing
         End Sub
 
 

@@ -874,6 +874,12 @@ Public MustInherit Class _PendenTemp
 		Protected Sub ClearJoinConditions()
 
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cont_Pent_J = Nothing
+			Me._QuemR_pent_J = Nothing
+			Me._DtAviso_pent_J = Nothing
+			Me._HrAviso_pent_J = Nothing
+			Me._Desc_pent_J = Nothing
+			Me._Status_pent_J = Nothing
 
 		End Sub
 

@@ -1992,6 +1992,22 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
 
         Protected Sub ClearJoinConditions() 
             _joinparameter.JoinConditions.Clear()
+            _QuemR_Pen_J = Nothing
+            _QdoL_pen_J = Nothing
+            _Num_pen_J = Nothing
+            _Desc_pen_J = Nothing
+            _QuemL_pen_J = Nothing
+            _QdoR_pen_J = Nothing
+            _DtPrev_pen_J = Nothing
+            _Status_pen_J = Nothing
+            _ComEmail_pen_J = Nothing
+            _NumDoc_pen_J = Nothing
+            _Empresa_pen_J = Nothing
+            _DtAviso_pen_J = Nothing
+            _HrAviso_pen_J = Nothing
+            _CodCateg_pen_J = Nothing
+            _Obs_pen_J = Nothing
+            _DataAtivacao_pen_J = Nothing
         End Sub
 
 

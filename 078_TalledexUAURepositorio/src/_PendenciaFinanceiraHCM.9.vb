@@ -585,12 +585,65 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
 		End Sub
 			
 		''' <summary>
-		''' This clears only the JoinConditions collection of the shared JoinParameter. The
-		''' per-column _J fields of this class are not touched by this call.
+		''' This clears the JoinConditions collection of the shared JoinParameter and
+		''' sets the per-column _J fields of this class back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 		
 		_joinparameter.JoinConditions.Clear()
+		_Num_pfh_J = Nothing
+		_NumIefh_pfh_J = Nothing
+		_EmpresaHCM_pfh_J = Nothing
+		_DhiPen_pfh_J = Nothing
+		_TipTit_pfh_J = Nothing
+		_CodFor_pfh_J = Nothing
+		_TipTis_pfh_J = Nothing
+		_CodCif_pfh_J = Nothing
+		_CodTrs_pfh_J = Nothing
+		_SerNfi_pfh_J = Nothing
+		_VncTit_pfh_J = Nothing
+		_ValTit_pfh_J = Nothing
+		_TipCol_pfh_J = Nothing
+		_NumCad_pfh_J = Nothing
+		_CodCal_pfh_J = Nothing
+		_TipCal_pfh_J = Nothing
+		_IniPer_pfh_J = Nothing
+		_IniFer_pfh_J = Nothing
+		_DatDem_pfh_J = Nothing
+		_CodDep_pfh_J = Nothing
+		_CodSin_pfh_J = Nothing
+		_RatGps_pfh_J = Nothing
+		_ObsTit_pfh_J = Nothing
+		_StsOpr_pfh_J = Nothing
+		_TipAgr_pfh_J = Nothing
+		_CodRed_pfh_J = Nothing
+		_CtaFin_pfh_J = Nothing
+		_CodNtg_pfh_J = Nothing
+		_CodCcu_pfh_J = Nothing
+		_CodRat_pfh_J = Nothing
+		_OriGps_pfh_J = Nothing
+		_CodOem_pfh_J = Nothing
+		_DatEnt_pfh_J = Nothing
+		_DatEmi_pfh_J = Nothing
+		_ModPag_pfh_J = Nothing
+		_FilSap_pfh_J = Nothing
+		_GruCon_pfh_J = Nothing
+		_CodRec_pfh_J = Nothing
+		_TitTer_pfh_J = Nothing
+		_CodUsu_pfh_J = Nothing
+		_CodBan_pfh_J = Nothing
+		_CodAge_pfh_J = Nothing
+		_NumTit_pfh_J = Nothing
+		_IdProc_pfh_J = Nothing
+		_TipOpe_pfh_J = Nothing
+		_UsrCad_pfh_J = Nothing
+		_DtCad_pfh_J = Nothing
+		_Status_pfh_J = Nothing
+		_LogErros_pfh_J = Nothing
+		_Anexos_pfh_J = Nothing
+		_Empresa_pfh_J = Nothing
+		_FilialHCM_pfh_J = Nothing
+		_StatusTituloHCM_pfh_J = Nothing
 		
 		End Sub
 	

@@ -1574,11 +1574,27 @@ Public MustInherit Class _PendenciaFinanceiraHCMPagamento
   			End Sub
   			
   			''' <summary>
-  			''' Empties the JoinParameter's conditions. The _J caches of this instance keep their
-  			''' references.
+  			''' Empties the JoinParameter's conditions. The _J caches of this instance are also
+  			''' set back to Nothing.
   			''' </summary>
   			Protected Sub ClearJoinConditions()
   				Me._joinparameter.JoinConditions.Clear()
+  				Me._Num_pfhp_J = Nothing
+  				Me._NumPfh_pfhp_J = Nothing
+  				Me._NumPfhr_pfhp_J = Nothing
+  				Me._EmpresaProc_pfhp_J = Nothing
+  				Me._ObraProc_pfhp_J = Nothing
+  				Me._NumProc_pfhp_J = Nothing
+  				Me._CodForn_pfhp_J = Nothing
+  				Me._EmpresaBanco_pfhp_J = Nothing
+  				Me._NumeroBanco_pfhp_J = Nothing
+  				Me._ContaBanco_pfhp_J = Nothing
+  				Me._ConvenioConta_pfhp_J = Nothing
+  				Me._TipoChq_pfhp_J = Nothing
+  				Me._FormaPgto_pfhp_J = Nothing
+  				Me._TipoPgto_pfhp_J = Nothing
+  				Me._Grupo_pfhp_J = Nothing
+  				Me._NossoNumero_pfhp_J = Nothing
   			End Sub
   			
   			Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1589,6 +1589,15 @@ Public MustInherit Class _PendenciaObs
 		''' </summary>
 		Protected Sub ClearJoinConditions() 
 			_joinparameter.JoinConditions.Clear()
+			_Num_pdo_J = Nothing
+			_QuemRPen_pdo_J = Nothing
+			_QdoLPen_pdo_J = Nothing
+			_NumPen_pdo_J = Nothing
+			_UsrCad_pdo_J = Nothing
+			_Obs_pdo_J = Nothing
+			_DataCad_pdo_J = Nothing
+			_VisivelUAUweb_pdo_J = Nothing
+			_Tipo_pdo_J = Nothing
 		End Sub
 
 		''' <summary>

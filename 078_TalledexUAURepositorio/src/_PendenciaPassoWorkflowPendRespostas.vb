@@ -589,6 +589,13 @@ Public MustInherit Class _PendenciaPassoWorkflowPendRespostas
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumResp_ppwpr_J = Nothing
+			_NumVtwf_ppwpr_J = Nothing
+			_NumPasso_ppwpr_J = Nothing
+			_TipoResp_ppwpr_J = Nothing
+			_QuemRPen_ppwpr_J = Nothing
+			_QdoLPen_ppwpr_J = Nothing
+			_NumPen_ppwpr_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -973,10 +973,17 @@ Public MustInherit Class _PergFormulario
 
         ''' <summary>
         ''' Removes every condition on this join, including ones added through the cached
-        ''' properties. Those cached fields still point at the removed conditions.
+        ''' properties. Those cached fields are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_PergForm_J = Nothing
+            _NumForm_PergForm_J = Nothing
+            _Descr_PergForm_J = Nothing
+            _TipoResp_PergForm_J = Nothing
+            _TipoObjeto_PergForm_J = Nothing
+            _NumColunas_PergForm_J = Nothing
+            _Ordem_PergForm_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1171,6 +1171,13 @@ End Function
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear ()
+			Me._Num_Perg_J = Nothing
+			Me._Descr_Perg_J = Nothing
+			Me._TipoResp_Perg_J = Nothing
+			Me._DataCad_Perg_J = Nothing
+			Me._UsrCad_Perg_J = Nothing
+			Me._DataAlt_Perg_J = Nothing
+			Me._UsrAlt_Perg_J = Nothing
 		End Sub
 
 		#Region "TearOff's"

@@ -859,6 +859,11 @@ Private _whereClause As WhereClause = Nothing
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCatSet_Per_J = Nothing
+			_Mes_Per_J = Nothing
+			_Valor_Per_J = Nothing
+			_NumBloco_Per_J = Nothing
+			_Porc_Per_J = Nothing
 		End Sub
 
 

@@ -633,6 +633,14 @@ Public MustInherit Class _PermAcessoEstrutCons
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Usuario_paetc_J = Nothing
+			Me._NumPasta_paetc_J = Nothing
+			Me._TipoPasta_paetc_J = Nothing
+			Me._NumEtc_paetc_J = Nothing
+			Me._IntExtEstrut_paetc_J = Nothing
+			Me._IntExtPasta_paetc_J = Nothing
+			Me._UsrCad_paetc_J = Nothing
+			Me._DataCad_paetc_J = Nothing
 		End Sub
 
 		''' <summary>

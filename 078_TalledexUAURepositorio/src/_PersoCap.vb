@@ -1293,6 +1293,17 @@ Public MustInherit Class _PersoCap
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_per_J = Nothing
+            Me._Cap_per_J = Nothing
+            Me._ProvReal_per_J = Nothing
+            Me._Etapa_per_J = Nothing
+            Me._CredDeb_per_J = Nothing
+            Me._EspObrBcoFor_per_J = Nothing
+            Me._Compl_per_J = Nothing
+            Me._HistPadrao_per_J = Nothing
+            Me._Anexos_Per_J = Nothing
+            Me._Ano_Per_J = Nothing
+            Me._CodId_per_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

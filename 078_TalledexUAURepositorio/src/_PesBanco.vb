@@ -1056,6 +1056,14 @@ Public MustInherit Class _PesBanco
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Pes_pcb_J = Nothing
+            _Banco_pcb_J = Nothing
+            _Agencia_pcb_J = Nothing
+            _Conta_pcb_J = Nothing
+            _Padrao_pcb_J = Nothing
+            _NomeAg_pcb_J = Nothing
+            _TipoConta_pcb_J = Nothing
+            _DebitoAutomatico_pcb_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

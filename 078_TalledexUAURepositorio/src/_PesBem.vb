@@ -1040,6 +1040,14 @@ Public MustInherit Class _PesBem
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_pb_J = Nothing
+			_Seq_pb_J = Nothing
+			_Descr_pb_J = Nothing
+			_Tipo_pb_J = Nothing
+			_Valor_pb_J = Nothing
+			_Moeda_pb_J = Nothing
+			_Codigo_pb_J = Nothing
+			_Anexos_pb_J = Nothing
 		End Sub
 
 		''' <summary>

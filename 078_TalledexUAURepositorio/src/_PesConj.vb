@@ -2501,6 +2501,27 @@ Public MustInherit Class _PesConj
 		End Sub
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_pc_J = Nothing
+			_Nome_pc_J = Nothing
+			_Dtcas_pc_J = Nothing
+			_Dtnasc_pc_J = Nothing
+			_Profis_pc_J = Nothing
+			_Serv_pc_J = Nothing
+			_Cargo_pc_J = Nothing
+			_Renda_pc_J = Nothing
+			_Moeda_pc_J = Nothing
+			_Cpf_pc_J = Nothing
+			_Fone_pc_J = Nothing
+			_Ramal_pc_J = Nothing
+			_Doc_pc_J = Nothing
+			_Tdoc_pc_J = Nothing
+			_Dtdoc_pc_J = Nothing
+			_RegimeCasam_pc_J = Nothing
+			_Ci_pc_J = Nothing
+			_Nacion_pc_J = Nothing
+			_OrgExp_pc_J = Nothing
+			_Naturalid_pc_J = Nothing
+			_DataExp_pc_J = Nothing
 		End Sub
 		''' <summary>
 		''' When the key is already present, the existing condition is returned and Operand is

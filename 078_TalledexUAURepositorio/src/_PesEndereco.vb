@@ -2062,6 +2062,23 @@ Public MustInherit Class _PesEndereco
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodPes_pend_J = Nothing
+			_Tipo_pend_J = Nothing
+			_Endereco_pend_J = Nothing
+			_Bairro_pend_J = Nothing
+			_Cidade_pend_J = Nothing
+			_UF_pend_J = Nothing
+			_CEP_pend_J = Nothing
+			_NumEnd_pend_J = Nothing
+			_ComplEndereco_pend_J = Nothing
+			_ReferEnd_pend_J = Nothing
+			_Proprio_pend_J = Nothing
+			_NumCid_pend_J = Nothing
+			_NumBrr_pend_J = Nothing
+			_NumLogr_pend_J = Nothing
+			_CodEmp_pend_J = Nothing
+			_NomeEmp_pend_J = Nothing
+			_TipoEndEmp_pend_J = Nothing
 		End Sub			
 
 		Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter as Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

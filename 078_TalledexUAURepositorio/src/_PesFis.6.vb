@@ -484,11 +484,44 @@ Partial Public MustInherit Class _PesFis
         End Sub
 
         ''' <summary>
-        ''' Clears only the join parameter's conditions. The per-field cached conditions in this
-        ''' class stay set, and the field properties keep returning them afterwards.
+        ''' Clears the join parameter's conditions. The per-field cached conditions in this
+        ''' class are set back to Nothing, so the field properties fetch new ones afterwards.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_pf_J = Nothing
+            Me._Lotacao_pf_J = Nothing
+            Me._Cargo_pf_J = Nothing
+            Me._Dtadm_pf_J = Nothing
+            Me._Corresp_pf_J = Nothing
+            Me._Estciv_pf_J = Nothing
+            Me._Doc_pf_J = Nothing
+            Me._Tdoc_pf_J = Nothing
+            Me._Dtdoc_pf_J = Nothing
+            Me._Sexo_pf_J = Nothing
+            Me._Nacion_pf_J = Nothing
+            Me._Numdep_pf_J = Nothing
+            Me._Pai_pf_J = Nothing
+            Me._Dtpai_pf_J = Nothing
+            Me._Mae_pf_J = Nothing
+            Me._Dtmae_pf_J = Nothing
+            Me._Naturalid_pf_J = Nothing
+            Me._CodNacao_pf_J = Nothing
+            Me._CodGrau_pf_J = Nothing
+            Me._CodRaca_pf_J = Nothing
+            Me._CodSMil_pf_J = Nothing
+            Me._UfNasc_pf_J = Nothing
+            Me._CidadeNat_pf_J = Nothing
+            Me._FatorRH_pf_J = Nothing
+            Me._RegCasamento_pf_J = Nothing
+            Me._Cdi_pf_J = Nothing
+            Me._NumPro_pf_J = Nothing
+            Me._UniaoEstavel_pf_J = Nothing
+            Me._DetalhaNacao_pf_J = Nothing
+            Me._CodNacaoOrigem_pf_J = Nothing
+            Me._CodMunicNasc_pf_J = Nothing
+            Me._IndicativoFiscal_pf_J = Nothing
+            Me._FormaTributacao_pf_J = Nothing
         End Sub
         ''' <summary>
         ''' Finds or adds the join condition for one column on this clause's join parameter and
@@ -543,7 +576,7 @@ Partial Public MustInherit Class _PesFis
 
         ''' <summary>
         ''' Same caching as Cod_pf. Each field property reads its TearOff member at most once
-        ''' per clause.
+        ''' per clause between calls to ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property Lotacao_pf() As JoinCondition
             Get
@@ -762,8 +795,8 @@ Partial Public MustInherit Class _PesFis
         End Property
 
         ''' <summary>
-        ''' Same caching as Cod_pf. Unlike the aggregate side, there is no reset here that sets
-        ''' the cached conditions back to Nothing.
+        ''' Same caching as Cod_pf. As on the aggregate side, ClearJoinConditions sets the
+        ''' cached conditions back to Nothing.
         ''' </summary>
         Public ReadOnly Property Cdi_pf() As JoinCondition
             Get
@@ -841,8 +874,8 @@ Partial Public MustInherit Class _PesFis
         End Property
 
         ''' <summary>
-        ''' Each cached condition stays Nothing until its property is first read, and nothing in
-        ''' this class sets it back to Nothing.
+        ''' Each cached condition stays Nothing until its property is first read, and only
+        ''' ClearJoinConditions sets it back to Nothing.
         ''' </summary>
         Private _Cod_pf_J As JoinCondition = Nothing
         Private _Lotacao_pf_J As JoinCondition = Nothing

@@ -1436,6 +1436,16 @@ Public Class JoinClause
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_PesDef_J = Nothing
+			_Fisica_PesDef_J = Nothing
+			_Auditiva_PesDef_J = Nothing
+			_Visual_PesDef_J = Nothing
+			_Mental_PesDef_J = Nothing
+			_Intelectual_PesDef_J = Nothing
+			_Reabilitado_PesDef_J = Nothing
+			_Observacao_PesDef_J = Nothing
+			_DtAlt_PesDef_J = Nothing
+			_UsrAlt_PesDef_J = Nothing
 		End Sub
 		
 		

@@ -1447,6 +1447,17 @@ Public MustInherit Class _PesFiscal
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()            
+            Me._CodPes_pfis_J = Nothing
+            Me._ReterPIS_pfis_J = Nothing
+            Me._ReterCOFINS_pfis_J = Nothing
+            Me._ReterIR_pfis_J = Nothing
+            Me._ReterINSS_pfis_J = Nothing
+            Me._ReterISS_pfis_J = Nothing
+            Me._ReterCSLL_pfis_J = Nothing
+            Me._SubstitutoTributario_pfis_J = Nothing
+            Me._IndDesFolhaCPRB_pfis_J = Nothing
+            Me._TipoContribuinteICMS_pfis_J = Nothing
+            Me._ConsumidorFinal_pfis_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQUAL) as JoinCondition

@@ -1087,6 +1087,14 @@ Public MustInherit Class _PesHash
 	
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_PHash_J = Nothing
+			_TabOrigem_PHash_J = Nothing
+			_Campo_PHash_J = Nothing
+			_Valor_PHash_J = Nothing
+			_UsrCad_PHash_J = Nothing
+			_DtCad_PHash_J = Nothing
+			_CodPes_PHash_J = Nothing
+			_NumPpt_PHash_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -834,6 +834,13 @@ Public MustInherit Class _PesJur
 
 			    Protected Sub ClearJoinConditions()			
 				    Me._joinparameter.JoinConditions.Clear()
+				    Me._Cod_pj_J = Nothing
+				    Me._Contato_pj_J = Nothing
+				    Me._Contato2_pj_J = Nothing
+				    Me._InsSuframa_pj_J = Nothing
+				    Me._Natureza_pj_J = Nothing
+				    Me._OptanteSimples_pj_J = Nothing
+				    Me._ANS_pj_J = Nothing
                 End Sub
 
                 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -431,6 +431,11 @@ Public MustInherit Class _PesJurRepresentante
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodPesJur_pjr_J = Nothing
+            Me._CodPesFis_pjr_J = Nothing
+            Me._CodCad_pjr_J = Nothing
+            Me._DataCad_pjr_J = Nothing
+            Me._UsrCad_pjr_J = Nothing
         End Sub
 
 

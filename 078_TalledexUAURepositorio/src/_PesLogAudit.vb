@@ -1385,11 +1385,19 @@ End Class
 	    End Sub   
 
         ''' <summary>
-        ''' Removes every condition of this join, including those cached in the _J fields, while the
-        ''' cache itself keeps pointing at them.
+        ''' Removes every condition of this join, including those cached in the _J fields, and sets
+        ''' those fields back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
                 Me._joinparameter.JoinConditions.Clear()
+                Me._Cod_PLog_J = Nothing
+                Me._Origem_PLog_J = Nothing
+                Me._UsrCad_PLog_J = Nothing
+                Me._CodPes_PLog_J = Nothing
+                Me._DtCad_PLog_J = Nothing
+                Me._Acao_PLog_J = Nothing
+                Me._CodProspect_PLog_J = Nothing
+                Me._CodClgpd_Plog_J = Nothing
         End Sub
 
         ''' <summary>

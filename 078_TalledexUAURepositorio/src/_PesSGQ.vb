@@ -605,6 +605,13 @@ Public MustInherit Class _PesSGQ
 		
 		Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodPessoas_pes_J = Nothing
+            _QualiFor_pes_J = Nothing
+            _Audi_pes_J = Nothing
+            _Emp_pes_J = Nothing
+            _Funcionario_Pes_J = Nothing
+            _Cliente_pes_J = Nothing
+            _Fornecedor_pes_J = Nothing
         End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As _PesSGQ.JoinClause, _

@@ -374,6 +374,12 @@ Public MustInherit Class _PesTel
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Pes_tel_J = Nothing
+            _Fone_tel_J = Nothing
+            _Ddd_tel_J = Nothing
+            _Ram_tel_J = Nothing
+            _Tipo_tel_J = Nothing
+            _Principal_tel_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

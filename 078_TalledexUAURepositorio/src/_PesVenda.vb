@@ -814,6 +814,9 @@ Public MustInherit Class _PesVenda
 
 		Protected Sub ClearJoinConditions()
 			 _joinparameter.JoinConditions.Clear()
+			 _CodPes_pven_J = Nothing
+			 _RecebeBoletoCorreio_pven_J = Nothing
+			 _RecebeBoletoEmail_pven_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter,  Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

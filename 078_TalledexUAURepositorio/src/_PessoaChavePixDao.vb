@@ -68,6 +68,14 @@ Partial Public Class _PessoaChavePix
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_pespix_J = Nothing
+			_CodPes_pespix_J = Nothing
+			_TipoChave_pespix_J = Nothing
+			_Chave_pespix_J = Nothing
+			_DataCad_pespix_J = Nothing
+			_UsrCad_pespix_J = Nothing
+			_AtInat_pespix_J = Nothing
+			_Padrao_pespix_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

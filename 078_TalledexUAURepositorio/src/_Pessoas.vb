@@ -2649,11 +2649,40 @@ Public MustInherit Class _Pessoas
         End Sub
 
         ''' <summary>
-        ''' Clears only the JoinParameter's conditions. The cached _..._J fields in this
-        ''' instance still refer to the removed conditions.
+        ''' Clears the JoinParameter's conditions and sets the cached _..._J fields in
+        ''' this instance back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Cod_pes_J = Nothing
+            _Nome_pes_J = Nothing
+            _Tipo_pes_J = Nothing
+            _Cpf_pes_J = Nothing
+            _Dtcad_pes_J = Nothing
+            _Dtnasc_pes_J = Nothing
+            _IntExt_pes_J = Nothing
+            _UsrCad_pes_J = Nothing
+            _UsrAlt_pes_J = Nothing
+            _Status_pes_J = Nothing
+            _Tratamento_pes_J = Nothing
+            _Email_pes_J = Nothing
+            _EndWWW_pes_J = Nothing
+            _Matricula_Pes_J = Nothing
+            _AtInat_pes_J = Nothing
+            _DataAlt_pes_J = Nothing
+            _NomeFant_Pes_J = Nothing
+            _Anexos_pes_J = Nothing
+            _InscrMunic_pes_J = Nothing
+            _Inscrest_pes_J = Nothing
+            _Login_pes_J = Nothing
+            _Senha_pes_J = Nothing
+            _CNAE_pes_J = Nothing
+            _DataCadPortal_pes_J = Nothing
+            _CadastradoPrefeituraGyn_pes_J = Nothing
+            _HabilitadoRiscoSacado_pes_J = Nothing
+            _CEI_Pes_J = Nothing
+            _IntegradoEDI_pes_J = Nothing
+            _BloqueioLgpd_Pes_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _Pessoas.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1242,6 +1242,21 @@ Public MustInherit Class _PessoasDoc
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodPes_Doc_J = Nothing
+			_Tipo_Doc_J = Nothing
+			_Registro_Doc_J = Nothing
+			_OrgaoEmissor_Doc_J = Nothing
+			_CodNacao_Doc_J = Nothing
+			_UF_Doc_J = Nothing
+			_DataEmissao_Doc_J = Nothing
+			_DataValidade_Doc_J = Nothing
+			_Categoria_Doc_J = Nothing
+			_ZonaEleit_Doc_J = Nothing
+			_Secao_Doc_J = Nothing
+			_TipoEntClasse_Doc_J = Nothing
+			_SeqConselho_Doc_J = Nothing
+			_DataAlt_Doc_J = Nothing
+			_UsrAlt_Doc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

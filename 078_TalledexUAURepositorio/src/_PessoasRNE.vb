@@ -1087,11 +1087,25 @@ Public MustInherit Class _PessoasRNE
         
         ''' <summary>
         ''' Removes every condition of this join, including those added through
-        ''' AddJoinCondition. The per-column cache in this object is not cleared, so cached
-        ''' properties can still return removed conditions.
+        ''' AddJoinCondition. The per-column cache in this object is also cleared.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodPes_Rne_J = Nothing
+            Me._RegEstrangeiro_Rne_J = Nothing
+            Me._OrgaoEmissor_Rne_J = Nothing
+            Me._DataExpedicao_Rne_J = Nothing
+            Me._DataChegadaEstrangeiro_Rne_J = Nothing
+            Me._DataNaturEstrangeiro_Rne_J = Nothing
+            Me._PortariaNaturalizacao_Rne_J = Nothing
+            Me._CasadoBrasileiro_Rne_J = Nothing
+            Me._FilhoBrasileiro_Rne_J = Nothing
+            Me._NacaoOrigem_Rne_J = Nothing
+            Me._DataAlt_Rne_J = Nothing
+            Me._UsrAlt_Rne_J = Nothing
+            Me._NumCid_Rne_J = Nothing
+            Me._TmpResidImigrante_Rne_J = Nothing
+            Me._CondIngImigrante_Rne_J = Nothing
         End Sub
         
         ''' <summary>

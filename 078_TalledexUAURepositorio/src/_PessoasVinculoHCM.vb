@@ -1036,6 +1036,13 @@ Public MustInherit Class _PessoasVinculoHCM
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_pvh_J = Nothing
+			Me._CodPes_pvh_J = Nothing
+			Me._EmpresaHCM_pvh_J = Nothing
+			Me._TipoHCM_pvh_J = Nothing
+			Me._NumCadHCM_pvh_J = Nothing
+			Me._UsrAlteracao_pvh_J = Nothing
+			Me._DtAlteracao_pvh_J = Nothing
 		End Sub
 			
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter as UAUADODB.Parameter, Optional Operand as Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Igual) as Talledex.UAU.DAL.JoinCondition

@@ -777,6 +777,10 @@ Public MustInherit Class _PessoasVinculoHCMDep
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_pvhd_J = Nothing
+            _NumPvh_pvhd_J = Nothing
+            _CodPes_pvhd_J = Nothing
+            _CodDepHCM_pvhd_J = Nothing
         End Sub
 
         ''' <summary>

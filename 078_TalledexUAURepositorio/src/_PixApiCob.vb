@@ -1292,11 +1292,18 @@ Public MustInherit Class _PixApiCob
         End Sub
 
         ''' <summary>
-        ''' Clears the conditions on the shared JoinParameter only. Properties already read on
-        ''' this instance still return their cached condition objects.
+        ''' Clears the conditions on the shared JoinParameter and the condition objects cached
+        ''' by properties already read on this instance.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_Pac_J = Nothing
+            Me._NumBanco_Pac_J = Nothing
+            Me._MetodoREST_Pac_J = Nothing
+            Me._UrlAPI_Pac_J = Nothing
+            Me._VersaoAPI_Pac_J = Nothing
+            Me._NomeRequisicao_Pac_J = Nothing
+            Me._Ambiente_Pac_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

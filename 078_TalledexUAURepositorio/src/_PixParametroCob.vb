@@ -2167,10 +2167,29 @@ Public MustInherit Class _PixParametroCob
 
 		''' <summary>
 		''' Empties every condition on the wrapped JoinParameter. The per-column _..._J fields of
-		''' this wrapper are not cleared here.
+		''' this wrapper are set back to Nothing too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_Ppc_J = Nothing
+			_Num_Ppc_J = Nothing
+			_UrlWebhook_Ppc_J = Nothing
+			_CorFundoCobImpressa_Ppc_J = Nothing
+			_CorFonteCobImpressa_Ppc_J = Nothing
+			_LogoBase64_Ppc_J = Nothing
+			_YourClientId_Ppc_J = Nothing
+			_YourClientSecret_Ppc_J = Nothing
+			_Ambiente_Ppc_J = Nothing
+			_Banco_Ppc_J = Nothing
+			_Conta_Ppc_J = Nothing
+			_Chave_Ppc_J = Nothing
+			_NumPadraoEmail_Ppc_J = Nothing
+			_CertificadoDigitalP12_Ppc_J = Nothing
+			_DataCriacaoCert_Ppc_J = Nothing
+			_TokenCertificado_Ppc_J = Nothing
+			_UsrCadCertificado_Ppc_J = Nothing
+			_DiasExpiracaoPix_Ppc_J = Nothing
+			_DataAtualizacaoCert_Ppc_J = Nothing
 		End Sub
 
 		''' <summary>

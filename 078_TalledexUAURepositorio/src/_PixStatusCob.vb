@@ -636,6 +636,9 @@ Public MustInherit Class _PixStatusCob
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_Pixsc_J = Nothing
+			_Descricao_Pixsc_J = Nothing
+			_StatusBacen_Pixsc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, _

@@ -633,6 +633,38 @@ Partial Public MustInherit Class _PixTransacaoCob
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_Ptc_J = Nothing
+			Me._Txid_Ptc_J = Nothing
+			Me._NumRevisao_Ptc_J = Nothing
+			Me._EmpresaPixEmissor_ptc_J = Nothing
+			Me._BancoPixEmissor_ptc_J = Nothing
+			Me._ContaPixEmissor_ptc_J = Nothing
+			Me._ChavePixEmissor_ptc_J = Nothing
+			Me._UsrCad_ptc_J = Nothing
+			Me._DataCriacao_ptc_J = Nothing
+			Me._StatusPixCob_Ptc_J = Nothing
+			Me._UrlPayloadLocation_Ptc_J = Nothing
+			Me._JsonRegistro_Ptc_J = Nothing
+			Me._Endtoendid_Ptc_J = Nothing
+			Me._ValorPago_Ptc_J = Nothing
+			Me._DataHoraPagamento_Ptc_J = Nothing
+			Me._InfoPagador_Ptc_J = Nothing
+			Me._CpfCnpjPagador_Ptc_J = Nothing
+			Me._NomePagador_Ptc_J = Nothing
+			Me._DataCancelamento_Ptc_J = Nothing
+			Me._UsrCancelamento_Ptc_J = Nothing
+			Me._DataVencimento_Ptc_J = Nothing
+			Me._ExpiracaoSegundos_Ptc_J = Nothing
+			Me._ClienteVen_Ptc_J = Nothing
+			Me._DataCriacaoShort_Ptc_J = Nothing
+			Me._QRCodeBase64_Ptc_J = Nothing
+			Me._ValorTotalCob_Ptc_J = Nothing
+			Me._NumPadraoCob_Ptc_J = Nothing
+			Me._DescricaoInfoAdicionais_Ptc_J = Nothing
+			Me._PixCopiaCola_Ptc_J = Nothing
+			Me._JsonRetornoPagamento_Ptc_J = Nothing
+			Me._DataCalculo_Ptc_J = Nothing
+			Me._TipoTransacao_Ptc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1651,6 +1651,19 @@ Public MustInherit Class _PixTransacaoCobParcelas
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Id_ptcp_J = Nothing
+            _Id_Ptc_J = Nothing
+            _Obra_Ptcp_J = Nothing
+            _NumVend_Ptcp_J = Nothing
+            _NumParc_Ptcp_J = Nothing
+            _Tipo_Ptcp_J = Nothing
+            _NumParcGer_Ptcp_J = Nothing
+            _Empresa_Ptcp_J = Nothing
+            _DataVencimento_Ptcp_J = Nothing
+            _ValorParcela_Ptcp_J = Nothing
+            _Antecipacao_Ptcp_J = Nothing
+            _ValorAcrecimo_Ptcp_J = Nothing
+            _ValorDesconto_Ptcp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, _

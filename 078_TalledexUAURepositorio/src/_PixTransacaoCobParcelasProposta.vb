@@ -1695,6 +1695,18 @@ Public MustInherit Class _PixTransacaoCobParcelasProposta
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_Ptcpp_J = Nothing
+			Me._IdPtc_Ptcpp_J = Nothing
+			Me._NumProp_Ptcpp_J = Nothing
+			Me._NumParc_Ptcpp_J = Nothing
+			Me._Tipo_Ptcpp_J = Nothing
+			Me._NumParcGer_Ptcpp_J = Nothing
+			Me._Empresa_Ptcpp_J = Nothing
+			Me._DataVencimento_Ptcpp_J = Nothing
+			Me._ValorParcela_Ptcpp_J = Nothing
+			Me._Antecipacao_Ptcpp_J = Nothing
+			Me._ValorAcrescimo_Ptcpp_J = Nothing
+			Me._ValorDesconto_Ptcpp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1422,11 +1422,23 @@ Public MustInherit Class _PlanInsumo
         End Sub
 
         ''' <summary>
-        ''' Removes every condition on this join, including those cached in the _J fields, which
-        ''' still point at the removed objects.
+        ''' Removes every condition on this join, including those cached in the _J fields,
+        ''' and sets those fields back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_pi_J = Nothing
+            Me._Item_pi_J = Nothing
+            Me._Serv_pi_J = Nothing
+            Me._Prod_pi_J = Nothing
+            Me._Contrato_pi_J = Nothing
+            Me._Obra_pi_J = Nothing
+            Me._CodIns_pi_J = Nothing
+            Me._AtInat_pi_J = Nothing
+            Me._UsrAlt_pi_J = Nothing
+            Me._DataAlt_pi_J = Nothing
+            Me._Num_pi_J = Nothing
+            Me._Origem_pi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -678,6 +678,13 @@ Public MustInherit Class _PlanInsumoPadrao
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodIns_pi_J = Nothing
+			_NumPlt_pi_J = Nothing
+			_NumPpl_pi_J = Nothing
+			_AtInat_pi_J = Nothing
+			_UsrAlt_pi_J = Nothing
+			_DataAlt_pi_J = Nothing
+			_Unid_pi_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) as Talledex.UAU.DAL.JoinCondition

@@ -1265,6 +1265,24 @@ Private Class MyFields
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ppl_J = Nothing
+            Me._Prod_ppl_J = Nothing
+            Me._Contrato_ppl_J = Nothing
+            Me._Item_ppl_J = Nothing
+            Me._Dini_ppl_J = Nothing
+            Me._Dfim_ppl_J = Nothing
+            Me._Descricao_ppl_J = Nothing
+            Me._Unid_ppl_J = Nothing
+            Me._Qtde_ppl_J = Nothing
+            Me._QtdeVen_ppl_J = Nothing
+            Me._Controle_ppl_J = Nothing
+            Me._Tipo_ppl_J = Nothing
+            Me._CodPes_ppl_J = Nothing
+            Me._Anexos_ppl_J = Nothing
+            Me._PorcentComissao_ppl_J = Nothing
+            Me._CatProd_ppl_J = Nothing
+            Me._ProdutoRateioPadrao_ppl_J = Nothing
+            Me._AtInat_ppl_J = Nothing
         End Sub
 
         Public Overloads Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1796,11 +1796,24 @@ Me._joinparameter.ClearResultColumnFromJoinedTable()
 End Sub
 
 ''' <summary>
-''' Only the dictionary is cleared. The _..._J fields keep their conditions, so the
-''' cached properties go on returning them without adding them back.
+''' The dictionary is cleared and the _..._J fields are set back to Nothing, so the
+''' cached properties add new conditions on their next read.
 ''' </summary>
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._Empresa_pr_J = Nothing
+Me._Obra_pr_J = Nothing
+Me._Mes_pr_J = Nothing
+Me._Prod_pr_J = Nothing
+Me._Contrato_pr_J = Nothing
+Me._Venda_pr_J = Nothing
+Me._DtVen_Pr_J = Nothing
+Me._Plano_pr_J = Nothing
+Me._TipoParc_Pr_J = Nothing
+Me._Parcela_pr_J = Nothing
+Me._Data_Pr_J = Nothing
+Me._Valor_Pr_J = Nothing
+Me._ValorReaj_Pr_J = Nothing
 End Sub			
 
 ''' <summary>

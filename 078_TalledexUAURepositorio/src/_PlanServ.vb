@@ -864,6 +864,17 @@ Public MustInherit Class _PlanServ
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_pls_J = Nothing
+            _Obra_pls_J = Nothing
+            _Item_pls_J = Nothing
+            _Mes_pls_J = Nothing
+            _Serv_pls_J = Nothing
+            _Prod_pls_J = Nothing
+            _Contrato_pls_J = Nothing
+            _Qdade_pls_J = Nothing
+            _Dini_pls_J = Nothing
+            _Dfim_pls_J = Nothing
+            _Anexos_pls_J = Nothing
         End Sub
 
         <System.Runtime.InteropServices.ComVisibleAttribute(False)> _

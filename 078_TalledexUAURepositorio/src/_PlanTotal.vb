@@ -2338,11 +2338,34 @@ Public MustInherit Class _PlanTotal
 		
 		''' <summary>
 		''' Removes every condition on this join, including ones created through the tear-off or
-		''' AddJoinCondition. The cached per-column fields in this clause still point at the removed
-		''' objects.
+		''' AddJoinCondition. The cached per-column fields in this clause are set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_plt_J = Nothing
+			_Obra_plt_J = Nothing
+			_Item_plt_J = Nothing
+			_Serv_plt_J = Nothing
+			_Prod_plt_J = Nothing
+			_Contrato_plt_J = Nothing
+			_Id_plt_J = Nothing
+			_Descr_plt_J = Nothing
+			_CodGrupo_plt_J = Nothing
+			_G1g2_plt_J = Nothing
+			_DataIni_plt_J = Nothing
+			_DataFim_plt_J = Nothing
+			_ProdEq_plt_J = Nothing
+			_Custo_plt_J = Nothing
+			_Anexos_plt_J = Nothing
+			_Qtde_plt_J = Nothing
+			_Unid_plt_J = Nothing
+			_RateioCRD_plt_J = Nothing
+			_ValidarCusto_plt_J = Nothing
+			_TipoControle_plt_J = Nothing
+			_Integrado_plt_J = Nothing
+			_CodExternoInteg_plt_J = Nothing
+			_AtInat_plt_J = Nothing
+			_TransfEntreInsumos_plt_J = Nothing
 		End Sub	
 		
 		<System.Runtime.InteropServices.ComVisible(False)> _

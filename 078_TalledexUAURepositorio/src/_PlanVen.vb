@@ -1151,6 +1151,14 @@ Partial Public MustInherit Class _PlanVen
 		Protected Sub ClearJoinConditions()
 		
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_plv_J = Nothing
+			Me._Obra_plv_J = Nothing
+			Me._Mes_plv_J = Nothing
+			Me._Prod_plv_J = Nothing
+			Me._Contrato_plv_J = Nothing
+			Me._Qdade_plv_J = Nothing
+			Me._Dini_plv_J = Nothing
+			Me._Dfim_plv_J = Nothing
 		
 		End Sub
 		

@@ -2162,11 +2162,30 @@ Public MustInherit Class _PlanVenProd
         End Sub
 
         ''' <summary>
-        ''' Protected, so only subclasses can drop all conditions. This does not clear the
-        ''' cached _..._J fields.
+        ''' Protected, so only subclasses can drop all conditions. It also sets the cached
+        ''' _..._J fields back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_pv_J = Nothing
+            _Obra_pv_J = Nothing
+            _Mes_pv_J = Nothing
+            _Prod_pv_J = Nothing
+            _Contrato_pv_J = Nothing
+            _Plano_pv_J = Nothing
+            _NVen_pv_J = Nothing
+            _DtVen_pv_J = Nothing
+            _Qdade_pv_J = Nothing
+            _Preco_pv_J = Nothing
+            _QtdeVen_pv_J = Nothing
+            _ObraSi_pv_J = Nothing
+            _InsumoSI_pv_J = Nothing
+            _Anexos_pv_J = Nothing
+            _UsrCad_pv_J = Nothing
+            _DataCad_pv_J = Nothing
+            _EmpresaSi_pv_J = Nothing
+            _NumVenda_pv_J = Nothing
+            _Status_pv_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -465,11 +465,44 @@ Partial Public MustInherit Class _Planilha
         End Sub
 
         ''' <summary>
-        ''' Empties the condition dictionary of the JoinParameter. Conditions already cached in
-        ''' the per-column fields of this class are left as they are.
+        ''' Empties the condition dictionary of the JoinParameter and sets the per-column
+        ''' fields of this class back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_pla_J = Nothing
+            _Obra_pla_J = Nothing
+            _NumOrca_pla_J = Nothing
+            _Serv_pla_J = Nothing
+            _Item_pla_J = Nothing
+            _Descr_pla_J = Nothing
+            _Unid_pla_J = Nothing
+            _Prodeq_pla_J = Nothing
+            _Custo_pla_J = Nothing
+            _Qdade_pla_J = Nothing
+            _Dini_pla_J = Nothing
+            _Dfim_pla_J = Nothing
+            _BDI_pla_J = Nothing
+            _CustoPorcent_pla_J = Nothing
+            _CustoUnitMao_pla_J = Nothing
+            _CustoUnitEquip_pla_J = Nothing
+            _CustoUnitMat_pla_J = Nothing
+            _CustoUnitServ_pla_J = Nothing
+            _CustoUnit_pla_J = Nothing
+            _CustoTot_pla_J = Nothing
+            _CustoUnitTrans_pla_J = Nothing
+            _CivilPes_pla_J = Nothing
+            _Anexos_Pla_J = Nothing
+            _DescrDetalhe_Pla_J = Nothing
+            _CodCateg_Pla_J = Nothing
+            _ItemQtdeUnid_pla_J = Nothing
+            _ItemPai_pla_J = Nothing
+            _Agrupador_pla_J = Nothing
+            _Totalizador_pla_J = Nothing
+            _Integrado_pla_J = Nothing
+            _CodExternoInteg_pla_J = Nothing
+            _Num_pla_J = Nothing
+            _Predecessoras_pla_J = Nothing
         End Sub
 
         ''' <summary>
@@ -511,7 +544,7 @@ Partial Public MustInherit Class _Planilha
 
         ''' <summary>
         ''' The condition for this column is fetched through TearOff once and cached. Later
-        ''' reads return the same JoinCondition object, even after ClearJoinConditions.
+        ''' reads return the same JoinCondition object until ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property Empresa_pla() As Talledex.UAU.DAL.JoinCondition
             Get

@@ -496,7 +496,8 @@ Partial Public MustInherit Class _Planilha
 			''' <summary>
 			''' On the first read, the condition is fetched through TearOff and kept in _Num_pla_J.
 			''' Later reads return the kept object without asking TearOff again, so a condition
-			''' later removed from or replaced in the clause is not seen here.
+			''' later removed from or replaced in the clause is not seen here until
+			''' ClearJoinConditions resets _Num_pla_J.
 			''' </summary>
 			Public ReadOnly Property Num_pla() As Talledex.UAU.DAL.JoinCondition
 				Get

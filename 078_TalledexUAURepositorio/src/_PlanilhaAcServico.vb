@@ -1691,6 +1691,19 @@ Public MustInherit Class _PlanilhaAcServico
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_pas_J = Nothing
+            _Obra_pas_J = Nothing
+            _NumOrca_pas_J = Nothing
+            _Serv_pas_J = Nothing
+            _Item_pas_J = Nothing
+            _Periodo_pas_J = Nothing
+            _Num_pas_J = Nothing
+            _Qtde_pas_J = Nothing
+            _DataCad_pas_J = Nothing
+            _UsrCad_pas_J = Nothing
+            _Sequencia_pas_J = Nothing
+            _CodExternoInteg_pas_J = Nothing
+            _OrigemOrc_pas_J = Nothing
         End Sub
 
         ''' <summary>

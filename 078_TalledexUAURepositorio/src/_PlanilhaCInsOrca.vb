@@ -851,6 +851,13 @@ Public MustInherit Class _PlanilhaCInsOrca
 		
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Empresa_PlaCIo_J = Nothing
+				_Obra_PlaCIo_J = Nothing
+				_NumOrca_PlaCIo_J = Nothing
+				_Item_PlaCIo_J = Nothing
+				_Comp_PlaCIo_J = Nothing
+				_Ins_PlaCIo_J = Nothing
+				_DMT_PlaCIo_J = Nothing
 			End Sub
 			
 			''' <summary>

@@ -1219,6 +1219,14 @@ Public MustInherit Class _PlanilhaCInsOrcaGe
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_PlaCIO_J = Nothing
+			_Obra_PlaCIO_J = Nothing
+			_NumOrca_PlaCIO_J = Nothing
+			_Item_PlaCIO_J = Nothing
+			_Comp_PlaCIO_J = Nothing
+			_Ins_PlaCIO_J = Nothing
+			_DMT_PlaCIO_J = Nothing
+			_NumGe_PlaCIO_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1017,6 +1017,13 @@ Public MustInherit Class _PlanilhaCronograma
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_plm_J = Nothing
+			_Obra_plm_J = Nothing
+			_NumOrca_plm_J = Nothing
+			_Serv_plm_J = Nothing
+			_Item_plm_J = Nothing
+			_Periodo_plm_J = Nothing
+			_Qtde_plm_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -430,6 +430,38 @@ Partial Public MustInherit Class _PlanilhaGe
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			 Me._joinparameter.JoinConditions.Clear()
+			 Me._Empresa_pla_J = Nothing
+			 Me._Obra_pla_J = Nothing
+			 Me._NumOrca_pla_J = Nothing
+			 Me._Serv_pla_J = Nothing
+			 Me._Item_pla_J = Nothing
+			 Me._Descr_pla_J = Nothing
+			 Me._Unid_pla_J = Nothing
+			 Me._ProdEq_pla_J = Nothing
+			 Me._Custo_pla_J = Nothing
+			 Me._Qdade_pla_J = Nothing
+			 Me._Dini_pla_J = Nothing
+			 Me._Dfim_pla_J = Nothing
+			 Me._BDI_pla_J = Nothing
+			 Me._CustoPorcent_pla_J = Nothing
+			 Me._CustoUnitMao_pla_J = Nothing
+			 Me._CustoUnitEquip_pla_J = Nothing
+			 Me._CustoUnitMat_pla_J = Nothing
+			 Me._CustoUnitServ_pla_J = Nothing
+			 Me._CustoUnit_pla_J = Nothing
+			 Me._CustoTot_pla_J = Nothing
+			 Me._CustoUnitTrans_pla_J = Nothing
+			 Me._CivilPes_pla_J = Nothing
+			 Me._Anexos_pla_J = Nothing
+			 Me._DescrDetalhe_pla_J = Nothing
+			 Me._CodCateg_pla_J = Nothing
+			 Me._ItemQtdeUnid_pla_J = Nothing
+			 Me._ItemPai_pla_J = Nothing
+			 Me._Agrupador_pla_J = Nothing
+			 Me._Totalizador_pla_J = Nothing
+			 Me._NumGe_pla_J = Nothing
+			 Me._Num_pla_J = Nothing
+			 Me._Predecessoras_pla_J = Nothing
 		End Sub
 
 

@@ -1713,10 +1713,20 @@ Public Class JoinClause
     
     ''' <summary>
     ''' Removes every join condition, including those reached through the column properties.
-    ''' Cached J fields in this instance still refer to the removed objects.
+    ''' Cached J fields in this instance are set back to Nothing too.
     ''' </summary>
     Protected Sub ClearJoinConditions()
         Me._joinparameter.JoinConditions.Clear()
+        Me._NumMsc_plc_J = Nothing
+        Me._Conta_plc_J = Nothing
+        Me._ResCnt_plc_J = Nothing
+        Me._Desc_plc_J = Nothing
+        Me._Tipo_plc_J = Nothing
+        Me._Anexos_plc_J = Nothing
+        Me._ContaReduz_plc_J = Nothing
+        Me._Ano_plc_J = Nothing
+        Me._ContaReferencial_plc_J = Nothing
+        Me._NaturezaSPEDContabil_plc_J = Nothing
     End Sub
 
     

@@ -1176,6 +1176,13 @@ Public MustInherit Class _PlanoContasProxAno
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Ano_ppa_J = Nothing
+			Me._NumMsc_ppa_J = Nothing
+			Me._ContaPlc_ppa_J = Nothing
+			Me._Empresa_ppa_J = Nothing
+			Me._ProxAno_ppa_J = Nothing
+			Me._ProxNumMsc_ppa_J = Nothing
+			Me._ProxContaPlc_ppa_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -926,11 +926,17 @@ Public MustInherit Class _PlanoIndexador
 		End Sub
 
 		''' <summary>
-		''' Clears only the join parameter's conditions. The cached _J fields of this wrapper
-		''' still point at the removed conditions.
+		''' Clears the join parameter's conditions and sets the cached _J fields of this
+		''' wrapper back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_pidx_J = Nothing
+			Me._NumVen_pidx_J = Nothing
+			Me._ObraVen_pidx_J = Nothing
+			Me._Data_pidx_J = Nothing
+			Me._IdxReaj_pidx_J = Nothing
+			Me._GrupoIdx_pidx_J = Nothing
 		End Sub
 
 		''' <summary>

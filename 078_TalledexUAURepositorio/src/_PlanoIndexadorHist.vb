@@ -947,6 +947,13 @@ Public MustInherit Class _PlanoIndexadorHist
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._ObraVen_pidxh_J = Nothing
+			Me._Empresa_pidxh_J = Nothing
+			Me._NumVen_pidxh_J = Nothing
+			Me._NumVhist_pidxh_J = Nothing
+			Me._IdxReaj_pidxh_J = Nothing
+			Me._Data_pidxh_J = Nothing
+			Me._GrupoIdx_pidxh_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -519,6 +519,15 @@ Public MustInherit Class _PlanoSaude
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Cod_pls_J = Nothing
+            _CodPes_pls_J = Nothing
+            _Descricao_pls_J = Nothing
+            _DataAlt_pls_J = Nothing
+            _UsrAlt_pls_J = Nothing
+            _Anexo_pls_J = Nothing
+            _DataInicio_pls_J = Nothing
+            _DataTermino_pls_J = Nothing
+            _CalcFerias_pls_J = Nothing
         End Sub
 
         ''' <summary>

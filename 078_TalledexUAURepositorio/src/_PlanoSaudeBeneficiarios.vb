@@ -977,6 +977,21 @@ Public MustInherit Class _PlanoSaudeBeneficiarios
 
            Protected Sub ClearJoinConditions()
                Me._joinparameter.JoinConditions.Clear()
+               Me._CodPlano_psb_J = Nothing
+               Me._CodFunc_psb_J = Nothing
+               Me._CodDep_psb_J = Nothing
+               Me._Matricula_psb_J = Nothing
+               Me._DataInicio_psb_J = Nothing
+               Me._DataTermino_psb_J = Nothing
+               Me._Perc_psb_J = Nothing
+               Me._Cod_psb_J = Nothing
+               Me._DataAlt_psb_J = Nothing
+               Me._UsrAlt_psb_J = Nothing
+               Me._DtVencCarteira_psb_J = Nothing
+               Me._DataAdesao_psb_J = Nothing
+               Me._NumCapRh_psb_J = Nothing
+               Me._Anexos_psb_J = Nothing
+               Me._MudarFaixa_psb_J = Nothing
            End Sub
 
            ''' <summary>

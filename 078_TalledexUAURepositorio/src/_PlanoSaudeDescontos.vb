@@ -931,6 +931,26 @@ Public MustInherit Class _PlanoSaudeDescontos
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodPlano_psd_J = Nothing
+            Me._CodTab_psd_J = Nothing
+            Me._CodBen_psd_J = Nothing
+            Me._MesFolha_psd_J = Nothing
+            Me._Valor_psd_J = Nothing
+            Me._Tipo_psd_J = Nothing
+            Me._UsrCad_psd_J = Nothing
+            Me._Data_Cad_psd_J = Nothing
+            Me._Observacao_psd_J = Nothing
+            Me._CodProvDesc_psd_J = Nothing
+            Me._Dirf_psd_J = Nothing
+            Me._DataAlt_psd_J = Nothing
+            Me._UsrAlt_psd_J = Nothing
+            Me._MesReferencia_psd_J = Nothing
+            Me._CodEmp_psd_J = Nothing
+            Me._LocalCalculo_psd_J = Nothing
+            Me._NumPsf_psd_J = Nothing
+            Me._Numero_psd_J = Nothing
+            Me._NumCapRHRes_psd_J = Nothing
+            Me._NumRes_psd_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1273,6 +1273,13 @@ Public MustInherit Class _PlanoSaudeEmpresa
 		Protected Sub ClearJoinConditions()
 		
 			_joinparameter.JoinConditions.Clear()
+			_Codpls_PlsEmp_J = Nothing
+			_NumSeq_PlsEmp_J = Nothing
+			_CodEmp_PlsEmp_J = Nothing
+			_DataInicio_PlsEmp_J = Nothing
+			_DataTermino_PlsEmp_J = Nothing
+			_UsrAlt_PlsEmp_J = Nothing
+			_DataAlt_PlsEmp_J = Nothing
 			
 		End Sub	
 		

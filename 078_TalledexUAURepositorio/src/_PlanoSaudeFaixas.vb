@@ -1230,6 +1230,14 @@ Public MustInherit Class _PlanoSaudeFaixas
 		
 		Protected Sub ClearJoinConditions()
 		    _joinparameter.JoinConditions.Clear()
+		    _Num_psf_J = Nothing
+		    _FaixaInicio_psf_J = Nothing
+		    _FaixaTermino_psf_J = Nothing
+		    _ValorFaixa_psf_J = Nothing
+		    _DataAlt_psf_J = Nothing
+		    _CodPst_psf_J = Nothing
+		    _CodPlano_psf_J = Nothing
+		    _UsrAlt_psf_J = Nothing
 		End Sub
 
         ''' <summary>

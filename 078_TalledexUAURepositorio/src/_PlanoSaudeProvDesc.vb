@@ -1111,6 +1111,13 @@ Public MustInherit Class _PlanoSaudeProvDesc
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumEvento_PlsPd_J = Nothing
+			_CodPls_PlsPd_J = Nothing
+			_CodProvDescPD_PlsPd_J = Nothing
+			_Tipo_PlsPd_J = Nothing
+			_DataAlt_PlsPd_J = Nothing
+			_UsrAlt_PlsPd_J = Nothing
+			_CodProvDescFer_PlsPd_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1014,6 +1014,11 @@ Public MustInherit Class _PlanoSaudeTabelas
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _CodPlano_pst_J = Nothing
+            _DataInicio_pst_J = Nothing
+            _DataTermino_pst_J = Nothing
+            _Cod_pst_J = Nothing
+            _Descricao_pst_J = Nothing
 
         End Sub
 

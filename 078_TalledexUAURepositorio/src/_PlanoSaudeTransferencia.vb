@@ -501,6 +501,11 @@ Public MustInherit Class _PlanoSaudeTransferencia
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRh_pstra_J = Nothing
+            _NumSeqTra_pstra_J = Nothing
+            _CodPlano_pstra_J = Nothing
+            _CodPsb_pstra_J = Nothing
+            _DataTermino_pstra_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

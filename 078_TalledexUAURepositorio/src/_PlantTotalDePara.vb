@@ -1482,6 +1482,15 @@ Public MustInherit Class _PlantTotalDePara
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_pltdp_J = Nothing
+            Me._Obra_pltdp_J = Nothing
+            Me._Item_pltdp_J = Nothing
+            Me._Serv_pltdp_J = Nothing
+            Me._Prod_pltdp_J = Nothing
+            Me._Contrato_pltdp_J = Nothing
+            Me._PlanoContas_Pltdp_J = Nothing
+            Me._UsrAlt_Pltdp_J = Nothing
+            Me._DataAlt_Pltdp_J = Nothing
         End Sub
 
         ''' <summary>

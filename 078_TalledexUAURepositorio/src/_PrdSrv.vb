@@ -2085,6 +2085,23 @@ Public MustInherit Class _PrdSrv
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProd_psc_J = Nothing
+            _Descricao_psc_J = Nothing
+            _Unidade_psc_J = Nothing
+            _TabPer_psc_J = Nothing
+            _Status_psc_J = Nothing
+            _UsrCad_psc_J = Nothing
+            _AtInat_psc_J = Nothing
+            _Obs_psc_J = Nothing
+            _Anexos_psc_J = Nothing
+            _NCM_psc_J = Nothing
+            _TipoUnidade_psc_J = Nothing
+            _NumApi_psc_J = Nothing
+            _Atividade_psc_J = Nothing
+            _CEST_psc_J = Nothing
+            _NumCsf_psc_J = Nothing
+            _NumToinf_psc_J = Nothing
+            _ContratoFinanciamento_psc_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim connumcoluna As String

@@ -1568,6 +1568,19 @@ Public MustInherit Class _PreAcompEntrega
 		Protected Sub ClearJoinConditions()
 
 			_joinparameter.JoinConditions.Clear()
+			_Num_pae_J = Nothing
+			_Empresa_pae_J = Nothing
+			_Obra_pae_J = Nothing
+			_NumProc_pae_J = Nothing
+			_ChaveNFe_pae_J = Nothing
+			_ChaveNfeFrete_pae_J = Nothing
+			_CodigoBarra_pae_J = Nothing
+			_CodigoBarraFrete_pae_J = Nothing
+			_UsrCad_pae_J = Nothing
+			_DataCad_pae_J = Nothing
+			_UsrAlt_pae_J = Nothing
+			_DataAlt_pae_J = Nothing
+			_Status_pae_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -1462,12 +1462,32 @@ Public MustInherit Class _PrecoMeta
 	End Sub
 
   ''' <summary>
-  ''' Empties JoinConditions but not the *_J caches of this instance. After a clear, a typed
-  ''' property read on the same instance still returns the old condition object, which is no longer
-  ''' in the dictionary. Reading through TearOff creates a fresh one.
+  ''' Empties JoinConditions and sets the *_J caches of this instance back to Nothing. After a
+  ''' clear, a typed property read on the same instance goes through TearOff, which creates a
+  ''' fresh one.
   ''' </summary>
   Protected Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._Num_PrecoMeta_J = Nothing
+           Me._Unid_PrecoMeta_J = Nothing
+           Me._CodNacao_PrecoMeta_J = Nothing
+           Me._DescUf_PrecoMeta_J = Nothing
+           Me._DataInicio_PrecoMeta_J = Nothing
+           Me._DataTermino_PrecoMeta_J = Nothing
+           Me._Tipo_PrecoMeta_J = Nothing
+           Me._TipoItemProc_PrecoMeta_J = Nothing
+           Me._Insumo_PrecoMeta_J = Nothing
+           Me._CodPes_PrecoMeta_J = Nothing
+           Me._PrecoMeta_PrecoMeta_J = Nothing
+           Me._UsrAlt_PrecoMeta_J = Nothing
+           Me._DataAlt_PrecoMeta_J = Nothing
+           Me._TornarAutomatico_PrecoMeta_J = Nothing
+           Me._TipoPM_PrecoMeta_J = Nothing
+           Me._Obra_PrecoMeta_J = Nothing
+           Me._Empresa_PrecoMeta_J = Nothing
+           Me._PrecoMetaFOB_PrecoMeta_J = Nothing
+           Me._Origem_PrecoMeta_J = Nothing
+           Me._DescrOrigem_PrecoMeta_J = Nothing
        End Sub
 
 	Public Function AddJoinCondition (ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As Parameter,  Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) as JoinCondition

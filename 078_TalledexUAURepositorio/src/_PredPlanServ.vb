@@ -761,6 +761,12 @@ Public MustInherit Class _PredPlanServ
 		Protected Sub ClearJoinConditions () 
 
 			_joinparameter.JoinConditions.Clear() 
+			_Empresa_pps_J = Nothing
+			_Obra_pps_J = Nothing
+			_Id_pps_J = Nothing
+			_IdPred_pps_J = Nothing
+			_Tipo_pps_J = Nothing
+			_Latencia_pps_J = Nothing
 
 		End Sub
 

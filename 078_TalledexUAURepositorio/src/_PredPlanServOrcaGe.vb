@@ -945,6 +945,12 @@ Public MustInherit Class _PredPlanServOrcaGe
         
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_opps_J = Nothing
+            Me._NumPla_opps_J = Nothing
+            Me._NumPlaPred_opps_J = Nothing
+            Me._Tipo_opps_J = Nothing
+            Me._Latencia_opps_J = Nothing
+            Me._NumGe_opps_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause As _PredPlanServOrcaGe.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1155,6 +1155,13 @@ Public MustInherit Class _Premissas
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumSet_Prem_J = Nothing
+            Me._NumContEmpree_Prem_J = Nothing
+            Me._CodEmpree_Prem_J = Nothing
+            Me._Emp_Prem_J = Nothing
+            Me._Tipo_Prem_J = Nothing
+            Me._Campo_Prem_J = Nothing
+            Me._Valor_Prem_J = Nothing
         End Sub
 
         ''' <summary>

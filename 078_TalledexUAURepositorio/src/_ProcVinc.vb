@@ -1669,6 +1669,17 @@ Public MustInherit Class _ProcVinc
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_PrVinc_J = Nothing
+            _Obra_PrVinc_J = Nothing
+            _NumProc_PrVinc_J = Nothing
+            _InsumoProc_PrVinc_J = Nothing
+            _Item_PrVinc_J = Nothing
+            _Prod_PrVinc_J = Nothing
+            _Contrato_PrVinc_J = Nothing
+            _Comp_PrVinc_J = Nothing
+            _InsumoPL_PrVinc_J = Nothing
+            _PLMes_PrVinc_J = Nothing
+            _NumProcVinc_PrVinc_J = Nothing
         End Sub
 
         ''' <summary>

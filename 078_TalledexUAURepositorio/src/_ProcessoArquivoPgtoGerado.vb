@@ -2644,11 +2644,31 @@ Public MustInherit Class _ProcessoArquivoPgtoGerado
 		End Sub
 
 		''' <summary>
-		''' Only the conditions held in the JoinParameter are cleared. Condition objects already
-		''' cached in this wrapper's fields are kept.
+		''' The conditions held in the JoinParameter are cleared, and the fields of this wrapper
+		''' that cache them are set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_papg_J = Nothing
+			_Empresa_papg_J = Nothing
+			_Obra_papg_J = Nothing
+			_NumProc_papg_J = Nothing
+			_NumParc_papg_J = Nothing
+			_NomeArquivoPgto_papg_J = Nothing
+			_LocalArquivoPgto_papg_J = Nothing
+			_StatusArquivo_papg_J = Nothing
+			_NossoNumero_papg_J = Nothing
+			_BancoFornecedor_papg_J = Nothing
+			_AgenciaFornecedor_papg_J = Nothing
+			_ContaFornecedor_papg_J = Nothing
+			_NumeroBancoPgto_papg_J = Nothing
+			_ContaCorrentePgto_papg_J = Nothing
+			_ConvenioPgto_papg_J = Nothing
+			_NomeArquivoBaixa_papg_J = Nothing
+			_OcorrenciaPagamento_papg_J = Nothing
+			_UsrCad_papg_J = Nothing
+			_DataCad_papg_J = Nothing
+			_Num_pespix_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -918,10 +918,28 @@ Public MustInherit Class _ProcessoESocial
 
         ''' <summary>
         ''' This clears every join condition on the parameter. The cached _J fields of this
-        ''' class are not cleared and can still point at the removed conditions.
+        ''' class are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Numero_proce_J = Nothing
+            _TipoProc_proce_J = Nothing
+            _NumProc_proce_J = Nothing
+            _Descricao_proce_J = Nothing
+            _Obs_proce_J = Nothing
+            _DataIniValidade_proce_J = Nothing
+            _DataFimValidade_proce_J = Nothing
+            _NacaoVara_proce_J = Nothing
+            _UfVara_proce_J = Nothing
+            _NumCidVara_proce_J = Nothing
+            _IdVara_proce_J = Nothing
+            _IndAutoria_proce_J = Nothing
+            _AtInat_proce_J = Nothing
+            _DataAlt_proce_J = Nothing
+            _UsrAlt_proce_J = Nothing
+            _Anexos_proce_J = Nothing
+            _IndMateriaProc_proce_J = Nothing
+            _CodEmp_proce_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

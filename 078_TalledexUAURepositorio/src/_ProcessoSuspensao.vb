@@ -844,6 +844,13 @@ Public MustInherit Class _ProcessoSuspensao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProcesso_susp_J = Nothing
+            _Numero_susp_J = Nothing
+            _IndSuspensao_susp_J = Nothing
+            _DataDecisao_susp_J = Nothing
+            _IndDeposito_susp_J = Nothing
+            _DataAlt_susp_J = Nothing
+            _UsrAlt_susp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As DAL.WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As DAL.JoinCondition

@@ -1164,6 +1164,17 @@ Public MustInherit Class _ProdutoContrato
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProd_prdc_J = Nothing
+            _Empresa_prdc_J = Nothing
+            _Obra_prdc_J = Nothing
+            _NumContrato_prdc_J = Nothing
+            _NumProdPlan_prdc_J = Nothing
+            _Qtde_prdc_J = Nothing
+            _VlrUnit_prdc_J = Nothing
+            _Obs_prdc_J = Nothing
+            _NumPlano_prdc_J = Nothing
+            _NumRateio_prdc_J = Nothing
+            _ContratoPPL_prdc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _ProdutoContrato.JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand as Dal.WhereParameter.Operand = Dal.WhereParameter.Operand.Equal) As JoinCondition

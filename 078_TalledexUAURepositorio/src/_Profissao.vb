@@ -1174,6 +1174,13 @@ Public MustInherit Class _Profissao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_pro_J = Nothing
+            _Descr_pro_J = Nothing
+            _AtInat_pro_J = Nothing
+            _UsrCad_pro_J = Nothing
+            _DataCad_pro_J = Nothing
+            _UsrAlt_pro_J = Nothing
+            _DataAlt_pro_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

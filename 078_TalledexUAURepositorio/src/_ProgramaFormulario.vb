@@ -1148,10 +1148,18 @@ Public MustInherit Class _ProgramaFormulario
     
         ''' <summary>
         ''' Clears every condition of the underlying JoinParameter, including those registered
-        ''' through TearOff. The cached _J fields on this clause are not reset.
+        ''' through TearOff. The cached _J fields on this clause are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodPrg_pfrm_J = Nothing
+            _CodFrm_pfrm_J = Nothing
+            _Acao_pfrm_J = Nothing
+            _CodEvFrm_pfrm_J = Nothing
+            _Atividade_pfrm_J = Nothing
+            _Tipo_pfrm_J = Nothing
+            _UsrCad_pfrm_J = Nothing
+            _DataCad_pfrm_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

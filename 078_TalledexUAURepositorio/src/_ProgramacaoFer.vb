@@ -1608,6 +1608,17 @@ Public MustInherit Class _ProgramacaoFer
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_PrgF_J = Nothing
+			_DataAnoAq_PrgF_J = Nothing
+			_Num_PrgF_J = Nothing
+			_QtdeDias_PrgF_J = Nothing
+			_DataCad_PrgF_J = Nothing
+			_UsrCad_PrgF_J = Nothing
+			_DataInicio_PrgF_J = Nothing
+			_DataFim_PrgF_J = Nothing
+			_NumFer_PrgF_J = Nothing
+			_DataAlt_PrgF_J = Nothing
+			_UsrAlt_PrgF_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -943,6 +943,13 @@ Public MustInherit Class _Programas
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Cod_prg_J = Nothing
+            Me._Tit_prg_J = Nothing
+            Me._Seq_prg_J = Nothing
+            Me._Status_prg_J = Nothing
+            Me._Anexos_prg_J = Nothing
+            Me._Obs_prg_J = Nothing
+            Me._AtInat_prg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -961,6 +961,14 @@ Public MustInherit Class _PropostaBloco
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_prp_J = Nothing
+            _Obra_prp_J = Nothing
+            _Num_prp_J = Nothing
+            _NumInicio_prp_J = Nothing
+            _NumFim_prp_J = Nothing
+            _UsrCad_prp_J = Nothing
+            _DataCad_prp_J = Nothing
+            _Vendedor_prp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as _PropostaBloco.JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition 

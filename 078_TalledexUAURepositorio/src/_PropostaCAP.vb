@@ -572,6 +572,9 @@ Public MustInherit Class _PropostaCAP
 
        Protected Sub ClearJoinConditions()
            _joinparameter.JoinConditions.Clear()
+           _NumProp_pcap_J = Nothing
+           _NumTipoCap_pcap_J = Nothing
+           _CAP_pcap_J = Nothing
        End Sub
 
 

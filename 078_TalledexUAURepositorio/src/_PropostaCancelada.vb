@@ -1327,6 +1327,13 @@ Public MustInherit Class _PropostaCancelada
 
       Protected Sub ClearJoinConditions()
          Me._joinparameter.JoinConditions.Clear()
+         Me._Empresa_ppd_J = Nothing
+         Me._Obra_ppd_J = Nothing
+         Me._NumPrpBloco_ppd_J = Nothing
+         Me._NumProposta_ppd_J = Nothing
+         Me._UsrCad_ppd_J = Nothing
+         Me._DataCad_ppd_J = Nothing
+         Me._Obs_ppd_J = Nothing
       End Sub
 
       Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

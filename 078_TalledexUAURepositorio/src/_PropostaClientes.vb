@@ -727,11 +727,16 @@ Public MustInherit Class _PropostaClientes
         End Sub
 
         ''' <summary>
-        ''' The cached _..._J fields are not reset here. Properties already read keep returning the
-        ''' conditions that were removed from the collection.
+        ''' The cached _..._J fields are reset here too, so properties already read register new
+        ''' conditions on their next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProp_pcli_J = Nothing
+            _NumPptCliente_pcli_J = Nothing
+            _Tipo_Pcli_J = Nothing
+            _PorcTitular_Pcli_J = Nothing
+            _EmiteBoleto_pcli_J = Nothing
         End Sub
 
         ''' <summary>

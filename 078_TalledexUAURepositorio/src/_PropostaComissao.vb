@@ -2331,6 +2331,26 @@ Public MustInherit Class _PropostaComissao
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumProp_pcs_J = Nothing
+            _Num_pcs_J = Nothing
+            _CodPes_pcs_J = Nothing
+            _PorcComissao_pcs_J = Nothing
+            _ValComissao_pcs_J = Nothing
+            _TipoPgto_pcs_J = Nothing
+            _TipoLanc_pcs_J = Nothing
+            _GerarProcesso_pcs_J = Nothing
+            _IndicaCaptador_pcs_J = Nothing
+            _CodCad_pcs_J = Nothing
+            _ParteHierarquia_pcs_J = Nothing
+            _GerarComissao_pcs_J = Nothing
+            _RegraLiberacao_pcs_J = Nothing
+            _PodeAlterar_pcs_J = Nothing
+            _UsrAcrescimo_pcs_J = Nothing
+            _DataAcrescimo_pcs_J = Nothing
+            _ValDesconto_pcs_J = Nothing
+            _UsrDesconto_pcs_J = Nothing
+            _DataDesconto_pcs_J = Nothing
+            _ValAcrescimo_pcs_J = Nothing
         End Sub
 
         ''' <summary>

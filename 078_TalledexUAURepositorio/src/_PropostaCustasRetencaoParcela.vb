@@ -1231,11 +1231,18 @@ End Property
   End Sub
 
   ''' <summary>
-  ''' Clears only the conditions stored in the JoinParameter. Column properties already
-  ''' cached on this JoinClause still return their old conditions.
+  ''' Clears the conditions stored in the JoinParameter and the cached fields of this
+  ''' JoinClause, so column properties register new conditions on their next read.
   ''' </summary>
   Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumPropPcr_pcrp_J = Nothing
+            _NumParc_pcrp_J = Nothing
+            _CapRepasse_pcrp_J = Nothing
+            _DataVenc_pcrp_J = Nothing
+            _ValRetencao_pcrp_J = Nothing
+            _CobrarTxAdm_pcrp_J = Nothing
+            _CobrarCPMF_pcrp_J = Nothing
   End Sub
 
         Public Function AddJoinCondition(byVal FromJoinClause as JoinClause, byVal ColumnParameter as UAUADODB.Parameter, Optional byVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -1556,11 +1556,22 @@ Public MustInherit Class _PropostaItens
 
         ''' <summary>
         ''' Removes every join condition from the JoinParameter, including those created through
-        ''' the TearOff properties. The cached fields of this JoinClause still point to the
-        ''' removed conditions afterwards.
+        ''' the TearOff properties. The cached fields of this JoinClause are also set back to
+        ''' Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_pit_J = Nothing
+            Me._NumProp_pit_J = Nothing
+            Me._Prod_pit_J = Nothing
+            Me._NumPer_pit_J = Nothing
+            Me._PrecoProd_pit_J = Nothing
+            Me._Qtde_pit_J = Nothing
+            Me._Contrato_pit_J = Nothing
+            Me._Item_pit_J = Nothing
+            Me._ValComissaoDir_pit_J = Nothing
+            Me._PorcentComissao_pit_J = Nothing
+            Me._UnicoItemDimob_pit_J = Nothing
         End Sub
 
         ''' <summary>

@@ -2550,6 +2550,29 @@ Public MustInherit Class _PropostaLogParc
 
 		Protected Sub ClearJoinConditions()		
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumProp_plp_J = Nothing
+			Me._NumParam_plp_J = Nothing
+			Me._TipoPar_plp_J = Nothing
+			Me._NumParc_plp_J = Nothing
+			Me._Valor_plp_J = Nothing
+			Me._PorcJuros_plp_J = Nothing
+			Me._CodTv_plp_J = Nothing
+			Me._IdxReaj_plp_J = Nothing
+			Me._Amort_plp_J = Nothing
+			Me._BeginEnd_plp_J = Nothing
+			Me._DataParc_plp_J = Nothing
+			Me._DataJuros_plp_J = Nothing
+			Me._DataReaj_plp_J = Nothing
+			Me._DtJurosComJuros_plp_J = Nothing
+			Me._GrupoIdx_plp_J = Nothing
+			Me._TipoValor_plp_J = Nothing
+			Me._DataSegJuros_plp_J = Nothing
+			Me._PorcSegJuros_plp_J = Nothing
+			Me._CarenciaAtraso_plp_J = Nothing
+			Me._CarenciaAtrasoCorrecao_plp_J = Nothing
+			Me._CobrarJurosProRata_plp_J = Nothing
+			Me._CobrarJurosProRataPrimeiroMes_plp_J = Nothing
+			Me._Competencia_plp_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -3052,6 +3052,29 @@ Public MustInherit Class _PropostaModeloParc
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumParam_pmp_J = Nothing
+			Me._NumProp_pmp_J = Nothing
+			Me._NumParc_pmp_J = Nothing
+			Me._Valor_pmp_J = Nothing
+			Me._PorcParc_pmp_J = Nothing
+			Me._PorcJuros_pmp_J = Nothing
+			Me._Amort_pmp_J = Nothing
+			Me._BeginEnd_pmp_J = Nothing
+			Me._DataParc_pmp_J = Nothing
+			Me._DataJuros_pmp_J = Nothing
+			Me._DataReaj_pmp_J = Nothing
+			Me._DtJurosComJuros_pmp_J = Nothing
+			Me._CodTv_pmp_J = Nothing
+			Me._TipoPar_pmp_J = Nothing
+			Me._IdxReaj_pmp_J = Nothing
+			Me._TipoValor_pmp_J = Nothing
+			Me._DataSegJuros_pmp_J = Nothing
+			Me._PorcSegJuros_pmp_J = Nothing
+			Me._CarenciaAtraso_pmp_J = Nothing
+			Me._CarenciaAtrasoCorrecao_pmp_J = Nothing
+			Me._CobrarJurosProRata_pmp_J = Nothing
+			Me._CobrarJurosProRataPrimeiroMes_pmp_J = Nothing
+			Me._Competencia_pmp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -472,6 +472,39 @@ Partial Public MustInherit Class _PropostaParcela
 			''' </summary>
 			Protected Sub ClearJoinConditions	
 				_joinparameter.JoinConditions.Clear			
+				_NumProp_ppar_J = Nothing
+				_NumParc_ppar_J = Nothing
+				_Tipo_pPar_J = Nothing
+				_NumParcGer_ppar_J = Nothing
+				_Data_ppar_J = Nothing
+				_Valor_ppar_J = Nothing
+				_Origem_ppar_J = Nothing
+				_JurosParc_ppar_J = Nothing
+				_CodTv_ppar_J = Nothing
+				_CodIdx_ppar_J = Nothing
+				_AmortParc_ppar_J = Nothing
+				_BeginEndParc_ppar_J = Nothing
+				_DataIdxParc_ppar_J = Nothing
+				_DataJurParc_ppar_J = Nothing
+				_TotParc_ppar_J = Nothing
+				_DataParc_ppar_J = Nothing
+				_GrupoIdx_ppar_J = Nothing
+				_GrupoParc_ppar_J = Nothing
+				_CobrarMulta_ppar_J = Nothing
+				_CobrarJurosAtr_ppar_J = Nothing
+				_CobrarImposto_ppar_J = Nothing
+				_CobrarCPMF_ppar_J = Nothing
+				_TotParcGrupo_ppar_J = Nothing
+				_DtJurosComJuros_ppar_J = Nothing
+				_DataIniPeriodoAluguel_ppar_J = Nothing
+				_DataSegJuros_ppar_J = Nothing
+				_PorcSegJuros_ppar_J = Nothing
+				_CarenciaAtraso_ppar_J = Nothing
+				_CarenciaAtrasoCorrecao_ppar_J = Nothing
+				_CobrarJurosProRata_ppar_J = Nothing
+				_CobrarJurosProRataPrimeiroMes_ppar_J = Nothing
+				_CobrarTaxaAdm_ppar_J = Nothing
+				_NumMdrPreferencial_ppar_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(FromJoinClause as JoinClause,ColumnParameter as UAUADODB.Parameter,Optional Operand as WhereParameter.Operand=WhereParameter.Operand.Equal) as JoinCondition
@@ -719,8 +752,8 @@ Partial Public MustInherit Class _PropostaParcela
 			End Property
 
 			''' <summary>
-			''' Only the lazy properties assign these caches. ClearJoinConditions and
-			''' ClearResultColumn leave them as they are.
+			''' The lazy properties fill these caches and ClearJoinConditions sets
+			''' them back to Nothing. ClearResultColumn leaves them as they are.
 			''' </summary>
 			Private _NumProp_ppar_J As JoinCondition = Nothing
 			Private _NumParc_ppar_J As JoinCondition = Nothing

@@ -11,8 +11,8 @@ Partial Public MustInherit Class _PropostaParcela
 
         ''' <summary>
         ''' Fetched lazily. TearOff is asked only on the first read, and later reads return the
-        ''' cached reference even if that condition is later removed from or replaced in the
-        ''' JoinParameter.
+        ''' cached reference until ClearJoinConditions resets it, even if that condition is
+        ''' otherwise removed from or replaced in the JoinParameter.
         ''' </summary>
         Public ReadOnly Property DataIniPeriodoAluguel_ppar() As JoinCondition
             Get

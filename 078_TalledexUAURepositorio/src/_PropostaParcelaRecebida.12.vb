@@ -355,12 +355,76 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
         End Sub
 
         ''' <summary>
-        ''' Only the shared condition collection is emptied. The cached _..._J fields keep the
-        ''' objects they already hold. A column property read after this call returns its
-        ''' earlier condition without adding it back to the collection.
+        ''' The shared condition collection is emptied and the cached _..._J fields are set
+        ''' back to Nothing, so a column property read after this call adds a new condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ppr_J = Nothing
+            Me._User_ppr_J = Nothing
+            Me._NumParcGer_ppr_J = Nothing
+            Me._Tipo_ppr_J = Nothing
+            Me._NumParc_ppr_J = Nothing
+            Me._NumProp_ppr_J = Nothing
+            Me._NumReceb_ppr_J = Nothing
+            Me._Data_ppr_J = Nothing
+            Me._PorcentVl_ppr_J = Nothing
+            Me._Valor_ppr_J = Nothing
+            Me._ValorConf_ppr_J = Nothing
+            Me._VlCorrecao_ppr_J = Nothing
+            Me._VlCorrecaoConf_ppr_J = Nothing
+            Me._VlMulta_ppr_J = Nothing
+            Me._VlMultaConf_ppr_J = Nothing
+            Me._VlJurosParc_ppr_J = Nothing
+            Me._VlJurosParcConf_ppr_J = Nothing
+            Me._VlJuros_ppr_J = Nothing
+            Me._VlJurosConf_ppr_J = Nothing
+            Me._VlDesconto_ppr_J = Nothing
+            Me._VlDescontoConf_ppr_J = Nothing
+            Me._VlAcresConf_ppr_J = Nothing
+            Me._VlAcres_ppr_J = Nothing
+            Me._Status_ppr_J = Nothing
+            Me._UserDesc_ppr_J = Nothing
+            Me._EParte_ppr_J = Nothing
+            Me._Cap_ppr_J = Nothing
+            Me._ValorResiduo_ppr_J = Nothing
+            Me._DtCalReaj_ppr_J = Nothing
+            Me._VlrDescAdiant_ppr_J = Nothing
+            Me._VlCorrecaoAtrConf_ppr_J = Nothing
+            Me._VlCorrecaoAtr_ppr_J = Nothing
+            Me._CapCorrecaoAtr_ppr_J = Nothing
+            Me._CapJuros_ppr_J = Nothing
+            Me._CapCorrecao_ppr_J = Nothing
+            Me._CapMulta_ppr_J = Nothing
+            Me._CapJurosAtr_ppr_J = Nothing
+            Me._CapAcrescimo_ppr_J = Nothing
+            Me._CapDesconto_ppr_J = Nothing
+            Me._Anexos_ppr_J = Nothing
+            Me._CapDescontoAntec_ppr_J = Nothing
+            Me._VlJurosParcEmb_ppr_J = Nothing
+            Me._VlJurosParcEmbConf_ppr_J = Nothing
+            Me._VlCorrecaoEmb_ppr_J = Nothing
+            Me._VlCorrecaoEmbConf_ppr_J = Nothing
+            Me._CapTaxaBol_ppr_J = Nothing
+            Me._VlTaxaBol_ppr_J = Nothing
+            Me._VlTaxaBolConf_ppr_J = Nothing
+            Me._ValDescontoCusta_ppr_J = Nothing
+            Me._ValDescontoCustaConf_ppr_J = Nothing
+            Me._CapDescontoCusta_ppr_J = Nothing
+            Me._ValDescontoImposto_ppr_J = Nothing
+            Me._ValDescontoImpostoConf_ppr_J = Nothing
+            Me._DataCad_ppr_J = Nothing
+            Me._CapRepasse_ppr_J = Nothing
+            Me._NumeroBanco_ppr_J = Nothing
+            Me._ContaBanco_ppr_J = Nothing
+            Me._TipoSeguro_ppr_J = Nothing
+            Me._ValorPrincipalPrice_ppr_J = Nothing
+            Me._ValorJurosPrice_ppr_J = Nothing
+            Me._CobrarJurosProRataPrimeiroMes_ppr_J = Nothing
+            Me._CapDescontoCondicional_ppr_J = Nothing
+            Me._ValDescontoCondicional_ppr_J = Nothing
+            Me._ValDescontoCondicionalConf_ppr_J = Nothing
+            Me._NumMdrPreferencial_ppr_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
@@ -401,8 +465,8 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
         ''' </summary>
         Public ReadOnly Property Num_ppr() As JoinCondition
             Get
-                ' Nothing marks "not yet fetched". Once set, the field is never reset in this
-                ' class.
+                ' Nothing marks "not yet fetched". Once set, the field is reset only by
+                ' ClearJoinConditions.
                 If _Num_ppr_J Is Nothing Then
                     _Num_ppr_J = TearOff.Num_ppr
                 End If

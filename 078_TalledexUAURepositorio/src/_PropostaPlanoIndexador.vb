@@ -624,6 +624,10 @@ Public MustInherit Class _PropostaPlanoIndexador
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _NumProp_ppi_J = Nothing
+            _Data_ppi_J = Nothing
+            _GrupoIdx_ppi_J = Nothing
+            _CodIdx_ppi_J = Nothing
 
         End Sub
 

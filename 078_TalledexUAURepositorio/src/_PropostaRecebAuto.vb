@@ -2447,6 +2447,27 @@ Public MustInherit Class _PropostaRecebAuto
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_rea_J = Nothing
+			Me._Banco_rea_J = Nothing
+			Me._SeuNum_rea_J = Nothing
+			Me._NumParcGerPpar_rea_J = Nothing
+			Me._TipoPpar_rea_J = Nothing
+			Me._NumParcPpar_rea_J = Nothing
+			Me._NumProp_rea_J = Nothing
+			Me._Agrupado_rea_J = Nothing
+			Me._DataEmis_rea_J = Nothing
+			Me._ValorPar_rea_J = Nothing
+			Me._Status_rea_J = Nothing
+			Me._ComRes_rea_J = Nothing
+			Me._ValorRes_rea_J = Nothing
+			Me._DataGera_rea_J = Nothing
+			Me._NumArq_rea_J = Nothing
+			Me._Antecipado_rea_J = Nothing
+			Me._StatusCarteira_rea_J = Nothing
+			Me._ValDesc_rea_J = Nothing
+			Me._ValRecebido_rea_J = Nothing
+			Me._ValDescontoCondicional_rea_J = Nothing
+			Me._DataLimiteDescCond_rea_J = Nothing
 		End Sub
 			
 		

@@ -1670,6 +1670,32 @@ Public MustInherit Class _PropostaRecebAutoConfirmado
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_rea_J = Nothing
+			_Banco_rea_J = Nothing
+			_NumBol_rea_J = Nothing
+			_SeuNum_rea_J = Nothing
+			_NumProp_rea_J = Nothing
+			_NumParcGerPpar_rea_J = Nothing
+			_NumParcPpar_rea_J = Nothing
+			_TipoPpar_rea_J = Nothing
+			_Agrupado_rea_J = Nothing
+			_ValorPar_rea_J = Nothing
+			_Status_rea_J = Nothing
+			_ComRea_rea_J = Nothing
+			_ValRes_rea_J = Nothing
+			_DataGera_rea_J = Nothing
+			_NumArq_rea_J = Nothing
+			_Antecipado_rea_J = Nothing
+			_StatusCarteira_rea_J = Nothing
+			_UsrCad_rea_J = Nothing
+			_UsrAlt_rea_J = Nothing
+			_OcorrenciaExclusao_rea_J = Nothing
+			_DataExclusao_rea_J = Nothing
+			_DataEmis_rea_J = Nothing
+			_ValDesc_rea_J = Nothing
+			_StatusConstrugiro_rea_J = Nothing
+			_ValDescontoCondicional_rea_J = Nothing
+			_DataLimiteDescCond_rea_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition( _

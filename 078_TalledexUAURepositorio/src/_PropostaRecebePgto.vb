@@ -1184,6 +1184,25 @@ Public MustInherit Class _PropostaRecebePgto
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_prpg_J = Nothing
+			_NumCont_prpg_J = Nothing
+			_Tipo_prpg_J = Nothing
+			_NumReceb_prpg_J = Nothing
+			_BancoChq_prpg_J = Nothing
+			_AgenciaChq_prpg_J = Nothing
+			_ContaChq_prpg_J = Nothing
+			_ProrrogaChq_prpg_J = Nothing
+			_Cheque_prpg_J = Nothing
+			_DataCad_prpg_J = Nothing
+			_Valor_prpg_J = Nothing
+			_DescTit_prpg_J = Nothing
+			_UserResp_prpg_J = Nothing
+			_User_prpg_J = Nothing
+			_Status_prpg_J = Nothing
+			_DataDev_prpg_J = Nothing
+			_Cliente_prpg_J = Nothing
+			_DataConciliacao_prpg_J = Nothing
+			_Empresa_prpg_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1391,8 +1391,22 @@ Public MustInherit Class _PropostaRecebePgtoCartao
 		Protected Sub ClearJoinConditions()
 			' Clears every condition on the joined table, including ones added through the
 			' column properties. Those properties rebuild a condition on their next read only
-			' if their cached value is Nothing.
+			' if their cached value is Nothing, so the lines below reset those values.
 			_joinparameter.JoinConditions.Clear()
+			_NumPrpg_prpc_J = Nothing
+			_NumTerminal_prpc_J = Nothing
+			_NSU_prpc_J = Nothing
+			_NumReferencia_prpc_J = Nothing
+			_CodAutorizacao_prpc_J = Nothing
+			_ValorTaxaCartao_prpc_J = Nothing
+			_Modalidade_prpc_J = Nothing
+			_TotalParcelas_prpc_J = Nothing
+			_NumResumoVenda_prpc_J = Nothing
+			_Empresa_prpc_J = Nothing
+			_Banco_prpc_J = Nothing
+			_Conta_prpc_J = Nothing
+			_NumEs_prpc_J = Nothing
+			_EntSai_prpc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -327,6 +327,43 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_NumPpr_rpd_J = Nothing
+				_NumPrpg_rpd_J = Nothing
+				_PercentValor_rpd_J = Nothing
+				_PercentPrinc_rpd_J = Nothing
+				_PercentCorr_rpd_J = Nothing
+				_PercentJurComp_rpd_J = Nothing
+				_PercentJurAtr_rpd_J = Nothing
+				_PercentMultaAtr_rpd_J = Nothing
+				_PercentAcres_rpd_J = Nothing
+				_PercentDesc_rpd_J = Nothing
+				_PercentCorrAtr_rpd_J = Nothing
+				_Cap_rpd_J = Nothing
+				_CapCorrecaoAtr_rpd_J = Nothing
+				_CapJuros_rpd_J = Nothing
+				_CapCorrecao_rpd_J = Nothing
+				_CapMulta_rpd_J = Nothing
+				_CapJurosAtr_rpd_J = Nothing
+				_CapAcrescimo_rpd_J = Nothing
+				_CapDesconto_rpd_J = Nothing
+				_CapDescontoAntec_rpd_J = Nothing
+				_CapTaxaBol_rpd_J = Nothing
+				_CapDescontoCusta_rpd_J = Nothing
+				_CapDescontoCondicional_rpd_J = Nothing
+				_CapRepasse_rpd_J = Nothing
+				_PercentDescAntec_rpd_J = Nothing
+				_PercentJurCompEmb_rpd_J = Nothing
+				_PercentCorrEmb_rpd_J = Nothing
+				_PercentTaxaBol_rpd_J = Nothing
+				_ObraFiscal_rpd_J = Nothing
+				_PercentDescontoCusta_rpd_J = Nothing
+				_PercentDescontoImposto_rpd_J = Nothing
+				_HistLancRec_rpd_J = Nothing
+				_DataContabil_rpd_J = Nothing
+				_ValorPrincipalPrice_rpd_J = Nothing
+				_ValorJurosPrice_rpd_J = Nothing
+				_PercentDescontoCondicional_rpd_J = Nothing
+				_NumMdr_rpd_J = Nothing
 			End Sub
 
 			''' <summary>

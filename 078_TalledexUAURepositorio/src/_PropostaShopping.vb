@@ -630,6 +630,18 @@ Public MustInherit Class _PropostaShopping
 
         Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumProp_psh_J = Nothing
+			_CodAtividade_psh_J = Nothing
+			_ContratoCto_psh_J = Nothing
+			_BaseAluguelPercentual_psh_J = Nothing
+			_Area_psh_J = Nothing
+			_Frente_psh_J = Nothing
+			_Profundidade_psh_J = Nothing
+			_NumLocal_psh_J = Nothing
+			_EmpresaFlc_psh_J = Nothing
+			_AluguelPercent_psh_J = Nothing
+			_TipoReceitaInformada_psh_J = Nothing
+			_ValPercenFPP_psh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter,Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -161,11 +161,101 @@ Partial Public MustInherit Class _PropostaVenda
 
         ''' <summary>
         ''' This removes every condition from the shared JoinParameter, whoever added it. The
-        ''' cached _J fields above are not reset. A property read before the clear keeps
-        ''' returning its earlier JoinCondition without adding it back.
+        ''' cached _J fields above are set back to Nothing, so a property read after a clear
+        ''' registers a new JoinCondition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumProp_pven_J = Nothing
+            Me._Empresa_pven_J = Nothing
+            Me._Obra_pven_J = Nothing
+            Me._NumPptCliente_pven_J = Nothing
+            Me._CodPesVendedor_pven_J = Nothing
+            Me._ValorTot_pven_J = Nothing
+            Me._Juros_pven_J = Nothing
+            Me._Multa_pven_J = Nothing
+            Me._Desconto_pven_J = Nothing
+            Me._Acrescimo_pven_J = Nothing
+            Me._Periodo_pven_J = Nothing
+            Me._UsrCad_pven_J = Nothing
+            Me._DataCad_pven_J = Nothing
+            Me._UsrAprov_pven_J = Nothing
+            Me._DataAprov_pven_J = Nothing
+            Me._UsrCancel_pven_J = Nothing
+            Me._DataCancel_pven_J = Nothing
+            Me._UsrConf_pven_J = Nothing
+            Me._DataConf_pven_J = Nothing
+            Me._StatusAprov_pven_J = Nothing
+            Me._Status_pven_J = Nothing
+            Me._PlanoIndexador_pven_J = Nothing
+            Me._JurContrato_pven_J = Nothing
+            Me._Adiantamento_pven_J = Nothing
+            Me._ReajusteAnual_pven_J = Nothing
+            Me._GerarResiduo_pven_J = Nothing
+            Me._CarenciaAtraso_pven_J = Nothing
+            Me._RetroagirIdx_pven_J = Nothing
+            Me._DataBaseResiduo_pven_J = Nothing
+            Me._CorrecaoAtr_pven_J = Nothing
+            Me._CorrecaoProRata_pven_J = Nothing
+            Me._CobrarTaxaBol_pven_J = Nothing
+            Me._ValProvisaoCurto_pven_J = Nothing
+            Me._ValProvisaoLongo_pven_J = Nothing
+            Me._CarenciaAtrasoCorrecao_pven_J = Nothing
+            Me._AntecipaCorrecao_pven_J = Nothing
+            Me._CobrarJurosRecPosChave_pven_J = Nothing
+            Me._TipoVenda_pven_J = Nothing
+            Me._CodDvg_pven_J = Nothing
+            Me._NumFin_pven_J = Nothing
+            Me._CodHrq_pven_J = Nothing
+            Me._NumComissao_pven_J = Nothing
+            Me._Obs_pven_J = Nothing
+            Me._MultaFracionada_pven_J = Nothing
+            Me._AntecipaJurosLinear_pven_J = Nothing
+            Me._PeriodoMesReajuste_pven_J = Nothing
+            Me._DataProposta_pven_J = Nothing
+            Me._ZerarCorrecaoNegativa_pven_J = Nothing
+            Me._JuroAtrasoMensal_pven_J = Nothing
+            Me._CorrecaoCrescente_pven_J = Nothing
+            Me._CorrecaoAtrasoPerson_pven_J = Nothing
+            Me._JurosAnual_pven_J = Nothing
+            Me._PeriodoMesJuros_pven_J = Nothing
+            Me._AnteciparCorrecaoProxPer_pven_J = Nothing
+            Me._Anexos_pven_J = Nothing
+            Me._PorcOportunidade_pven_J = Nothing
+            Me._AteHabiteSe_pven_J = Nothing
+            Me._RET_pven_J = Nothing
+            Me._NumRet_pven_J = Nothing
+            Me._NumCsf_pven_J = Nothing
+            Me._DataIniContrato_pven_J = Nothing
+            Me._DataFimContrato_pven_J = Nothing
+            Me._TipoFianca_pven_J = Nothing
+            Me._Txt1Fianca_pven_J = Nothing
+            Me._Txt2Fianca_pven_J = Nothing
+            Me._Txt3Fianca_pven_J = Nothing
+            Me._DataFianca_pven_J = Nothing
+            Me._ValFianca_pven_J = Nothing
+            Me._NomeSegIncendio_pven_J = Nothing
+            Me._ApoliceSegIncendio_pven_J = Nothing
+            Me._ValSegIncendio_pven_J = Nothing
+            Me._DataVencSegIncendio_pven_J = Nothing
+            Me._ContratoCEF_pven_J = Nothing
+            Me._HistLanc_pven_J = Nothing
+            Me._HistLancRec_pven_J = Nothing
+            Me._HistLancJurosCorrecao_pven_J = Nothing
+            Me._SPEDPisCofins_pven_J = Nothing
+            Me._Atividade_pven_J = Nothing
+            Me._DiaRepasse_pven_J = Nothing
+            Me._CobrarImposto_pven_J = Nothing
+            Me._CobrarTaxaAdm_pven_J = Nothing
+            Me._NumPcb_pven_J = Nothing
+            Me._UtilizarDescUltimaParc_pven_J = Nothing
+            Me._TipoContrato_pven_J = Nothing
+            Me._MetodoAmortizacao_pven_J = Nothing
+            Me._IndicPrecoPreObra_pven_J = Nothing
+            Me._IndicePrecoPosObra_pven_J = Nothing
+            Me._JurosAnualPercent_pven_J = Nothing
+            Me._AplicacaoJuros_pven_J = Nothing
+            Me._TermoReserva_pven_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1171,6 +1171,13 @@ Public MustInherit Class _PropostaVendaSeguro
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumProp_pvseg_J = Nothing
+            Me._Tipo_pvseg_J = Nothing
+            Me._PorTaxa_pvseg_J = Nothing
+            Me._Valor_pvseg_J = Nothing
+            Me._UsrCad_pvseg_J = Nothing
+            Me._DataCad_pvseg_J = Nothing
+            Me._Cap_pvseg_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

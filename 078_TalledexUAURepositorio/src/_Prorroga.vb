@@ -1142,6 +1142,14 @@ Public Class JoinClause
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_pro_J = Nothing
+		Me._NumProc_Pro_J = Nothing
+		Me._NumParc_Pro_J = Nothing
+		Me._Obra_Pro_J = Nothing
+		Me._NumProrrog_Pro_J = Nothing
+		Me._Data_Pro_J = Nothing
+		Me._Usr_Pro_J = Nothing
+		Me._DataCad_Pro_J = Nothing
 	End Sub
 
 	''' <summary>

@@ -1143,6 +1143,12 @@ Public Sub New(ByVal JParameter As JoinParameter)
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_pror_J = Nothing
+			Me._Chave_ProR_J = Nothing
+			Me._TipoPror_ProR_J = Nothing
+			Me._NumProrrog_ProR_J = Nothing
+			Me._Data_ProR_J = Nothing
+			Me._Usuario_ProR_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1914,6 +1914,22 @@ Public MustInherit Class _Prospect
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ppt_J = Nothing
+			Me._Nome_ppt_J = Nothing
+			Me._Tipo_ppt_J = Nothing
+			Me._CPF_ppt_J = Nothing
+			Me._DataCad_ppt_J = Nothing
+			Me._UsrCad_ppt_J = Nothing
+			Me._DataNasc_ppt_J = Nothing
+			Me._Email_ppt_J = Nothing
+			Me._NumCcm_ppt_J = Nothing
+			Me._CodPesRespons_ppt_J = Nothing
+			Me._CodPes_ppt_J = Nothing
+			Me._Contato_ppt_J = Nothing
+			Me._Anexos_ppt_J = Nothing
+			Me._CodDvg_ppt_J = Nothing
+			Me._NumLca_ppt_J = Nothing
+			Me._BloqueioLgpd_ppt_J = Nothing
 		End Sub
 	
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -986,6 +986,15 @@ Public MustInherit Class _ProspectAgrupRelacionamento
 		'		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumProsp_par_J = Nothing
+			_NumGrlc_par_J = Nothing
+			_NumPgr_par_J = Nothing
+			_NumRlc_par_J = Nothing
+			_UsrCad_par_J = Nothing
+			_DataCad_par_J = Nothing
+			_DataPrev_par_J = Nothing
+			_DataFim_par_J = Nothing
+			_Tipo_par_J = Nothing
 		End Sub
 				
 		'

@@ -1283,6 +1283,13 @@ Public MustInherit Class _ProspectDependente
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumPpt_Pdep_J = Nothing
+            Me._NumPptDep_Pdep_J = Nothing
+            Me._DataCasam_Pdep_J = Nothing
+            Me._Cartorio_Pdep_J = Nothing
+            Me._UsrCad_Pdep_J = Nothing
+            Me._NumGPar_Pdep_J = Nothing
+            Me._DataCad_Pdep_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _ProspectDependente.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -1519,6 +1519,16 @@ Public class ProspectDocColumnNames
 
 		Protected Overloads Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumPpt_ppd_J = Nothing
+			_Tipo_ppd_J = Nothing
+			_Registro_ppd_J = Nothing
+			_OrgaoEmissor_ppd_J = Nothing
+			_CodNacao_ppd_J = Nothing
+			_UfDoc_ppd_J = Nothing
+			_DataDoc_ppd_J = Nothing
+			_DataValidade_ppd_J = Nothing
+			_DataAlt_ppd_J = Nothing
+			_UsrAlt_ppd_J = Nothing
 		End Sub
 
 		Public Overloads Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1982,6 +1982,23 @@ Public MustInherit Class _ProspectEndereco
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumPpt_pend_J = Nothing
+            _Tipo_pend_J = Nothing
+            _Endereco_pend_J = Nothing
+            _Bairro_pend_J = Nothing
+            _Cidade_pend_J = Nothing
+            _UF_pend_J = Nothing
+            _CEP_pend_J = Nothing
+            _NumEnd_pend_J = Nothing
+            _ComplEndereco_pend_J = Nothing
+            _ReferEnd_pend_J = Nothing
+            _Proprio_pend_J = Nothing
+            _NumCid_pend_J = Nothing
+            _NumBrr_pend_J = Nothing
+            _NumLogr_pend_J = Nothing
+            _CodEmp_pend_J = Nothing
+            _NomeEmp_pend_J = Nothing
+            _TipoEndEmp_pend_J = Nothing
         End Sub
 
         ''' <summary>

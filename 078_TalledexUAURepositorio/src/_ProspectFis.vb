@@ -2366,10 +2366,29 @@ Public MustInherit Class _ProspectFis
 				
         ''' <summary>
         ''' Protected, so only derived classes can clear the conditions. The _J caches of this
-        ''' wrapper are not touched.
+        ''' wrapper are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumPpt_ppf_J = Nothing
+            Me._Sexo_ppf_J = Nothing
+            Me._EstCiv_ppf_J = Nothing
+            Me._RegCasamento_ppf_J = Nothing
+            Me._Mae_ppf_J = Nothing
+            Me._Pai_ppf_J = Nothing
+            Me._NumPro_ppf_J = Nothing
+            Me._Renda_ppf_J = Nothing
+            Me._Moeda_ppf_J = Nothing
+            Me._Cargo_ppf_J = Nothing
+            Me._CodigoNacao_ppf_J = Nothing
+            Me._RefPessoal1_ppf_J = Nothing
+            Me._RefPessoal1DDD_ppf_J = Nothing
+            Me._RefPessoal1Fone_ppf_J = Nothing
+            Me._RefPessoal2_ppf_J = Nothing
+            Me._RefPessoal2DDD_ppf_J = Nothing
+            Me._RefPessoal2Fone_ppf_J = Nothing
+            Me._NumCidNatural_ppf_J = Nothing
+            Me._UniaoEstavel_ppf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1279,6 +1279,14 @@ End sub
 		End Sub
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumProsp_pgr_J = Nothing
+			Me._NumGrlc_pgr_J = Nothing
+			Me._Num_pgr_J = Nothing
+			Me._DataCad_pgr_J = Nothing
+			Me._DataFim_pgr_J = Nothing
+			Me._UsrCad_pgr_J = Nothing
+			Me._Empresa_pgr_J = Nothing
+			Me._Obra_pgr_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter ,Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand  = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition
 			Dim jc As Talledex.UAU.DAL.JoinCondition

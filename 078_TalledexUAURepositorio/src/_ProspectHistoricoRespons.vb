@@ -712,6 +712,13 @@ Public MustInherit Class _ProspectHistoricoRespons
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumProsp_phr_J = Nothing
+			Me._Num_phr_J = Nothing
+			Me._CodPesRespons_phr_J = Nothing
+			Me._DataCad_phr_J = Nothing
+			Me._DataFim_phr_J = Nothing
+			Me._Obs_phr_J = Nothing
+			Me._UsrCad_phr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter,

@@ -2098,11 +2098,26 @@ Public MustInherit Class _ProspectInteresse
 			Me._joinparameter.ClearResultColumnFromJoinedTable()
 		End Sub
 		''' <summary>
-		''' Only the JoinParameter's collection is cleared. The _X_J fields of this JoinClause keep
-		''' the conditions they already hold.
+		''' The JoinParameter's collection is cleared and the _X_J fields of this JoinClause are
+		''' set back to Nothing.
 		''' </summary>
 		Protected sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_ppi_J = Nothing
+			Me._NumPpt_ppi_J = Nothing
+			Me._PrecoIni_ppi_J = Nothing
+			Me._PrecoFim_ppi_J = Nothing
+			Me._TipoImovel_ppi_J = Nothing
+			Me._UsrCad_ppi_J = Nothing
+			Me._DataCad_ppi_J = Nothing
+			Me._Anexos_ppi_J = Nothing
+			Me._Obs_ppi_J = Nothing
+			Me._UsrAltStatus_ppi_J = Nothing
+			Me._DataAltStatus_ppi_J = Nothing
+			Me._Status_ppi_J = Nothing
+			Me._QtdeQuarto_ppi_J = Nothing
+			Me._QtdeSuite_ppi_J = Nothing
+			Me._QtdeGaragem_ppi_J = Nothing
 		End sub
 		
 		

@@ -811,10 +811,15 @@ Public MustInherit Class _ProspectInteresseBairro
 		
 		''' <summary>
 		''' Empties the JoinConditions dictionary in the join parameter. Any condition cached in
-		''' this JoinClause keeps its reference after that.
+		''' this JoinClause is also set back to Nothing.
 		''' </summary>
 		Protected sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._NumPpt_pib_J = Nothing
+			Me._NumPpi_pib_J = Nothing
+			Me._Num_Pib_J = Nothing
+			Me._NumCid_pib_J = Nothing
+			Me._NumBrr_pib_J = Nothing
         End Sub
 		
 		Public function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

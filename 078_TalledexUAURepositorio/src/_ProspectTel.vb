@@ -874,6 +874,12 @@ Public MustInherit Class _ProspectTel
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumProsp_ptl_J = Nothing
+			_Fone_ptl_J = Nothing
+			_DDD_ptl_J = Nothing
+			_Ramal_ptl_J = Nothing
+			_Tipo_ptl_J = Nothing
+			_Principal_ptl_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1556,6 +1556,17 @@ Public MustInherit Class _ProvDescAdiantQuinz
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_PdAdQ_J = Nothing
+			_DataFolha_PdAdQ_J = Nothing
+			_CodProvDesc_PdAdQ_J = Nothing
+			_CredDeb_PdAdQ_J = Nothing
+			_Valor_PdAdQ_J = Nothing
+			_Qtde_PdAdQ_J = Nothing
+			_DataPagto_PdAdQ_J = Nothing
+			_Retencao_PdAdQ_J = Nothing
+			_Cap_PdAdQ_J = Nothing
+			_NumProc_PdAdQ_J = Nothing
+			_CodESocial_PdAdQ_J = Nothing
 		End Sub
 		
 		''' <summary>

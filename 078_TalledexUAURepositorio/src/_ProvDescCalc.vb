@@ -2339,6 +2339,21 @@ End Function
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_PDC_J = Nothing
+            _DataFolha_PDC_J = Nothing
+            _CodProvDesc_PDC_J = Nothing
+            _CredDeb_PDC_J = Nothing
+            _Valor_PDC_J = Nothing
+            _Qtde_PDC_J = Nothing
+            _DataPgto_PDC_J = Nothing
+            _TipoCalc_PDC_J = Nothing
+            _UsrCad_PDC_J = Nothing
+            _DataCad_PDC_J = Nothing
+            _Cap_PDC_J = Nothing
+            _Retencao_PDC_J = Nothing
+            _NumProc_PDC_J = Nothing
+            _CodESocial_PDC_J = Nothing
+            _ValorIntegral_PDC_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

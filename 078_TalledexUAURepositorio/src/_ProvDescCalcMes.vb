@@ -1655,6 +1655,21 @@ Public MustInherit Class _ProvDescCalcMes
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_PDCM_J = Nothing
+            _DataFolha_PDCM_J = Nothing
+            _CodProvDesc_PDCM_J = Nothing
+            _CredDeb_PDCM_J = Nothing
+            _Valor_PDCM_J = Nothing
+            _Qtde_PDCM_J = Nothing
+            _DataPgto_PDCM_J = Nothing
+            _TipoCalc_PDCM_J = Nothing
+            _UsrCad_PDCM_J = Nothing
+            _DataCad_PDCM_J = Nothing
+            _Cap_PDCM_J = Nothing
+            _Retencao_PDCM_J = Nothing
+            _NumProc_PDCM_J = Nothing
+            _CodESocial_PDCM_J = Nothing
+            _ValorIntegral_PDCM_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(byVal FromJoinClause as JoinClause, Byval ColumnParameter as Parameter, Optional Byval Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

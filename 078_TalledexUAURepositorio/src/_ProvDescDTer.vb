@@ -1147,6 +1147,17 @@ Partial Public MustInherit Class _ProvDescDTer
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCapRH_PDDTer_J = Nothing
+			_DataFolha_PDDTer_J = Nothing
+			_CodProvDesc_PDDTer_J = Nothing
+			_CredDeb_PDDTer_J = Nothing
+			_Valor_PDDTer_J = Nothing
+			_Qtde_PDDTer_J = Nothing
+			_DataPgto_PDDTer_J = Nothing
+			_Cap_PDDTer_J = Nothing
+			_Retencao_PDDTer_J = Nothing
+			_NumProc_PDDTer_J = Nothing
+			_CodESocial_PDDTer_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

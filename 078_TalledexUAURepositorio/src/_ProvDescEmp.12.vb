@@ -146,6 +146,70 @@ Partial Public MustInherit Class _ProvDescEmp
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodProvDesc_PDEmp_J = Nothing
+			Me._CodEmp_PDEmp_J = Nothing
+			Me._Descricao_PDEmp_J = Nothing
+			Me._Tipo_PDEmp_J = Nothing
+			Me._TipoCalculo_PDEmp_J = Nothing
+			Me._QtdeValor_PDEmp_J = Nothing
+			Me._Porcentual_PDEmp_J = Nothing
+			Me._BaseCalculo_PDEmp_J = Nothing
+			Me._HoraExtraDSR_PDEmp_J = Nothing
+			Me._PorcDSR_PDEmp_J = Nothing
+			Me._RAIS_PDEmp_J = Nothing
+			Me._CategDirf_PDEmp_J = Nothing
+			Me._Rescisao_PDEmp_J = Nothing
+			Me._Irrf_PDEmp_J = Nothing
+			Me._Inss_PDEmp_J = Nothing
+			Me._Fgts_PDEmp_J = Nothing
+			Me._DecTerceiro_PDEmp_J = Nothing
+			Me._Ferias_PDEmp_J = Nothing
+			Me._PensaoAl_PDEmp_J = Nothing
+			Me._ContSindical_PDEmp_J = Nothing
+			Me._BaseAdtoQuinz_PDEmp_J = Nothing
+			Me._AtInat_PDEmp_J = Nothing
+			Me._VerbaIrrf_PDEmp_J = Nothing
+			Me._VerbaDec_PDEmp_J = Nothing
+			Me._VerbaInss_PDEmp_J = Nothing
+			Me._Fixo_PDEmp_J = Nothing
+			Me._ValorLimite_PDEmp_J = Nothing
+			Me._ValorExterno_PDEmp_J = Nothing
+			Me._Instituto_PDEmp_J = Nothing
+			Me._UsrCad_PDEmp_J = Nothing
+			Me._DataCad_PDEmp_J = Nothing
+			Me._CodEntidade_PDEmp_J = Nothing
+			Me._Cap_PDEmp_J = Nothing
+			Me._UsrAlt_PDEmp_J = Nothing
+			Me._DataAlt_PDEmp_J = Nothing
+			Me._Retencao_PDEmp_J = Nothing
+			Me._CodTv_PDEmp_J = Nothing
+			Me._CodPesFav_PDEmp_J = Nothing
+			Me._ChequeNominal_PDEmp_J = Nothing
+			Me._DiasTrab_PDEmp_J = Nothing
+			Me._CodEventoRes_PDEmp_J = Nothing
+			Me._CodEventoPonto_PDEmp_J = Nothing
+			Me._Salario_PDEmp_J = Nothing
+			Me._Anexos_PDEmp_J = Nothing
+			Me._NumProcINSS_PDEmp_J = Nothing
+			Me._NumProcIRRF_PDEmp_J = Nothing
+			Me._NumProcFGTS_PDEmp_J = Nothing
+			Me._VerbaIrrfPlr_PDEmp_J = Nothing
+			Me._DiasHoras_PDEmp_J = Nothing
+			Me._CodIncINSS_PDEmp_J = Nothing
+			Me._CodIncIRRF_PDEmp_J = Nothing
+			Me._CodIncFGTS_PDEmp_J = Nothing
+			Me._ExtensaoDecisao_PDEmp_J = Nothing
+			Me._InicioValidade_PDEmp_J = Nothing
+			Me._TerminoValidade_PDEmp_J = Nothing
+			Me._DiasTrabDescFolha_PDEmp_J = Nothing
+			Me._DiasTrabDescAdiant_PDEmp_J = Nothing
+			Me._DiasTrabDescRescisao_PDEmp_J = Nothing
+			Me._CapEstorno_PDEmp_J = Nothing
+			Me._Observacao_PDEmp_J = Nothing
+			Me._Natureza_PDEmp_J = Nothing
+			Me._Alocacao_PDEmp_J = Nothing
+			Me._AlocacaoDiasTrabDesc_PDEmp_J = Nothing
+			Me._IncImp_PDEmp_J = Nothing
 		End Sub
 		#End Region	
 		

@@ -1547,6 +1547,19 @@ Public MustInherit Class _ProvDescFerias
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodProvDesc_PDFer_J = Nothing
+            _NumCapRH_PDFer_J = Nothing
+            _DataAnoAq_PDFer_J = Nothing
+            _NumFer_PDFer_J = Nothing
+            _DataFolha_PDFer_J = Nothing
+            _CredDeb_PDFer_J = Nothing
+            _Valor_PDFer_J = Nothing
+            _Qtde_PDFer_J = Nothing
+            _DataPgto_PDFer_J = Nothing
+            _Retencao_PDFer_J = Nothing
+            _Cap_PDFer_J = Nothing
+            _NumProc_PDFer_J = Nothing
+            _CodESocial_PDFer_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1188,6 +1188,13 @@ Public MustInherit Class _ProvDescFeriasDetalhe
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodProvDesc_PDFerD_J = Nothing
+            Me._NumCapRH_PDFerD_J = Nothing
+            Me._DataAnoAq_PDFerD_J = Nothing
+            Me._NumFer_PDFerD_J = Nothing
+            Me._DataFolha_PDFerD_J = Nothing
+            Me._CodDesconto_PDFerD_J = Nothing
+            Me._Valor_PDFerD_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand=WhereParameter.Operand.Equal) As JoinCondition

@@ -361,7 +361,7 @@ Partial Public MustInherit Class _ProvDescFunc
 
 		''' <summary>
 		''' Each field stays Nothing until its matching property is first read, and from then on
-		''' holds that condition for the life of this clause.
+		''' holds that condition until ClearJoinConditions sets it back to Nothing.
 		''' </summary>
 		Private _CodProvDesc_PDFunc_J As JoinCondition = Nothing
 		Private _NumCapRH_PDFunc_J As JoinCondition = Nothing
@@ -452,12 +452,77 @@ Partial Public MustInherit Class _ProvDescFunc
 		End Sub
 
 		''' <summary>
-		''' Only the parameter's JoinConditions collection is emptied. The cached fields and the
-		''' TearOff keep the objects they already hold, so a property read after this returns the
-		''' earlier condition rather than fetching a new one.
+		''' The parameter's JoinConditions collection is emptied and the cached fields are set
+		''' back to Nothing, so a property read after this fetches a new condition through the
+		''' TearOff.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodProvDesc_PDFunc_J = Nothing
+			Me._NumCapRH_PDFunc_J = Nothing
+			Me._Descricao_PDFunc_J = Nothing
+			Me._Tipo_PDFunc_J = Nothing
+			Me._TipoCalculo_PDFunc_J = Nothing
+			Me._QtdeValor_PDFunc_J = Nothing
+			Me._Porcentual_PDFunc_J = Nothing
+			Me._BaseCalculo_PDFunc_J = Nothing
+			Me._HoraExtraDSR_PDFunc_J = Nothing
+			Me._PorcDSR_PDFunc_J = Nothing
+			Me._RAIS_PDFunc_J = Nothing
+			Me._CategDirf_PDFunc_J = Nothing
+			Me._Rescisao_PDFunc_J = Nothing
+			Me._Irrf_PDFunc_J = Nothing
+			Me._Inss_PDFunc_J = Nothing
+			Me._Fgts_PDFunc_J = Nothing
+			Me._DecTerceiro_PDFunc_J = Nothing
+			Me._Ferias_PDFunc_J = Nothing
+			Me._PensaoAl_PDFunc_J = Nothing
+			Me._ContSindical_PDFunc_J = Nothing
+			Me._BaseAdtoQuinz_PDFunc_J = Nothing
+			Me._AtInat_PDFunc_J = Nothing
+			Me._VerbaIrrf_PDFunc_J = Nothing
+			Me._VerbaDec_PDFunc_J = Nothing
+			Me._VerbaInss_PDFunc_J = Nothing
+			Me._Fixo_PDFunc_J = Nothing
+			Me._ValorLimite_PDFunc_J = Nothing
+			Me._ValorExterno_PDFunc_J = Nothing
+			Me._Instituto_PDFunc_J = Nothing
+			Me._UsrCad_PDFunc_J = Nothing
+			Me._DataCad_PDFunc_J = Nothing
+			Me._CodEntidade_PDFunc_J = Nothing
+			Me._Cap_PDFunc_J = Nothing
+			Me._UsrAlt_PDFunc_J = Nothing
+			Me._DataAlt_PDFunc_J = Nothing
+			Me._Retencao_PDFunc_J = Nothing
+			Me._CodTv_PDFunc_J = Nothing
+			Me._CodPesFav_PDFunc_J = Nothing
+			Me._ChequeNominal_PDFunc_J = Nothing
+			Me._DiasTrab_PDFunc_J = Nothing
+			Me._CodEventoRes_PDFunc_J = Nothing
+			Me._Anexos_PDFunc_J = Nothing
+			Me._Salario_PDFunc_J = Nothing
+			Me._NumProcINSS_PDFunc_J = Nothing
+			Me._NumProcIRRF_PDFunc_J = Nothing
+			Me._NumProcFGTS_PDFunc_J = Nothing
+			Me._VerbaIrrfPlr_PDFunc_J = Nothing
+			Me._DiasHoras_PDFunc_J = Nothing
+			Me._CodIncINSS_PDFunc_J = Nothing
+			Me._CodIncIRRF_PDFunc_J = Nothing
+			Me._CodIncFGTS_PDFunc_J = Nothing
+			Me._ExtensaoDecisao_PDFunc_J = Nothing
+			Me._InicioValidade_PDFunc_J = Nothing
+			Me._TerminoValidade_PDFunc_J = Nothing
+			Me._DiasTrabDescFolha_PDFunc_J = Nothing
+			Me._DiasTrabDescAdiant_PDFunc_J = Nothing
+			Me._DiasTrabDescRescisao_PDFunc_J = Nothing
+			Me._CapEstorno_PDFunc_J = Nothing
+			Me._Observacao_PDFunc_J = Nothing
+			Me._CodEmp_PDFunc_J = Nothing
+			Me._CodEventoPonto_PDFunc_J = Nothing
+			Me._Natureza_PDFunc_J = Nothing
+			Me._Alocacao_PDFunc_J = Nothing
+			Me._AlocacaoDiasTrabDesc_PDFunc_J = Nothing
+			Me._IncImp_PDFunc_J = Nothing
 		End Sub
 
 		''' <summary>

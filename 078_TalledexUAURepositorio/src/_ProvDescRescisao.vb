@@ -869,6 +869,18 @@ Partial Public MustInherit Class _ProvDescRescisao
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_PdRes_J = Nothing
+            _CodProvDesc_PdRes_J = Nothing
+            _NumRes_PdRes_J = Nothing
+            _CredDeb_PdRes_J = Nothing
+            _Valor_PdRes_J = Nothing
+            _Qtde_PdRes_J = Nothing
+            _DataPgto_PdRes_J = Nothing
+            _Retencao_PdRes_J = Nothing
+            _Cap_PdRes_J = Nothing
+            _NumProc_PdRes_J = Nothing
+            _CapEstorno_PdRes_J = Nothing
+            _CodESocial_PDRes_J = Nothing
         End Sub
 
 

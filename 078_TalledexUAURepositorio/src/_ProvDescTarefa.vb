@@ -1034,6 +1034,12 @@ Public MustInherit Class _ProvDescTarefa
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodPesSind_PDTar_J = Nothing
+            _CodProvDesc_PDTar_J = Nothing
+            _ComposicaoTarefa_PDTar_J = Nothing
+            _ComposicaoHE_PDTar_J = Nothing
+            _DataCad_PDTar_J = Nothing
+            _UsrCad_PDTar_J = Nothing
         End Sub
 
 

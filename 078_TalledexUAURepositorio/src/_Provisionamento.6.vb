@@ -174,6 +174,37 @@ Inherits SqlClientEntity
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_Prov_J = Nothing
+			Me._Obra_Prov_J = Nothing
+			Me._NumCapRH_Prov_J = Nothing
+			Me._DataFolha_Prov_J = Nothing
+			Me._Tipo_Prov_J = Nothing
+			Me._QtdeAvos_Prov_J = Nothing
+			Me._ValorRemuneracao_Prov_J = Nothing
+			Me._ProvisaoRemuneracaoMes_Prov_J = Nothing
+			Me._ProvisaoRemuneracaoAcum_Prov_J = Nothing
+			Me._CAPRemuneracao_Prov_J = Nothing
+			Me._CAPFGTS_Prov_J = Nothing
+			Me._CAPINSS_Prov_J = Nothing
+			Me._ValorFGTSAcum_Prov_J = Nothing
+			Me._ValorInssAcum_Prov_J = Nothing
+			Me._ValorFGTSMes_Prov_J = Nothing
+			Me._ValorInssMes_Prov_J = Nothing
+			Me._ValorBaixaMes_Prov_J = Nothing
+			Me._BaseRemuneracao_Prov_J = Nothing
+			Me._ValorVerbasFixas_Prov_J = Nothing
+			Me._ValorMedias_Prov_J = Nothing
+			Me._ValorSalario_Prov_J = Nothing
+			Me._DataCad_Prov_J = Nothing
+			Me._UsrCad_Prov_J = Nothing
+			Me._ValorCalculo_Prov_J = Nothing
+			Me._ValorCalculoTerco_Prov_J = Nothing
+			Me._ValorCalculoDobro_Prov_J = Nothing
+			Me._ValorCalculoDobroTerco_Prov_J = Nothing
+			Me._Num_Prov_J = Nothing
+			Me._EmpresaProc_Prov_J = Nothing
+			Me._ObraProc_Prov_J = Nothing
+			Me._QtdeAvosUmTerco_Prov_J = Nothing
 		End Sub
 
 		''' <summary>

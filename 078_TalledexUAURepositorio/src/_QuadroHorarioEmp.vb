@@ -667,6 +667,16 @@ Public MustInherit Class _QuadroHorarioEmp
 
         Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_QdHEmp_J = Nothing
+			Me._NumHorTr_QdHEmp_J = Nothing
+			Me._CodEmp_QdHEmp_J = Nothing
+			Me._DataInicio_QdHEmp_J = Nothing
+			Me._DataTermino_QdHEmp_J = Nothing
+			Me._AtInat_QdHEmp_J = Nothing
+			Me._DataCad_QdHEmp_J = Nothing
+			Me._UsrCad_QdHEmp_J = Nothing
+			Me._DataAlt_QdHEmp_J = Nothing
+			Me._UsrAlt_QdHEmp_J = Nothing
         End Sub
 
         Public function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

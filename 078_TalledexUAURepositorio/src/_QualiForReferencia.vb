@@ -2101,6 +2101,21 @@ Public MustInherit Class _QualiForReferencia
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cod_QualiRef_J = Nothing
+			Me._CodPes_QualiRef_J = Nothing
+			Me._CodQuali_QualiRef_J = Nothing
+			Me._RazaoSocial_QualiRef_J = Nothing
+			Me._Contatos_QualiRef_J = Nothing
+			Me._Fones_QualiRef_J = Nothing
+			Me._Obs_QualiRef_J = Nothing
+			Me._Consultados_QualiRef_J = Nothing
+			Me._Aprovados_QualiRef_J = Nothing
+			Me._UsrCad_QualiRef_J = Nothing
+			Me._DtCad_QualiRef_J = Nothing
+			Me._UsrAlt_QualiRef_J = Nothing
+			Me._DtAlt_QualiRef_J = Nothing
+			Me._Emp_QualiRef_J = Nothing
+			Me._Anexos_QualiREf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1624,6 +1624,16 @@ Public MustInherit Class _QualificaFornecedor
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_Quali_J = Nothing
+            Me._CodPes_Quali_J = Nothing
+            Me._Emp_Quali_J = Nothing
+            Me._NumQuest_Quali_J = Nothing
+            Me._Status_Quali_J = Nothing
+            Me._DataQuali_Quali_J = Nothing
+            Me._UsrQuali_Quali_J = Nothing
+            Me._DataDesQuali_Quali_J = Nothing
+            Me._UsrDesQuali_Quali_J = Nothing
+            Me._Anexos_Quali_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -1134,6 +1134,15 @@ Public MustInherit Class _QualificacaoRh
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_qRh_J = Nothing
+            _Status_qRh_J = Nothing
+            _Anexos_qRh_J = Nothing
+            _NomeArquivo_qRh_J = Nothing
+            _LogErro_qRh_J = Nothing
+            _DtGeracao_qRh_J = Nothing
+            _UsrGeracao_qRh_J = Nothing
+            _DtRetorno_qRh_J = Nothing
+            _UsrRetorno_qRh_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _QualificacaoRh.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

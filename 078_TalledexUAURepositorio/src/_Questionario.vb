@@ -990,6 +990,11 @@ Public MustInherit Class _Questionario
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumForm_Quest_J = Nothing
+			Me._DataCad_Quest_J = Nothing
+			Me._UsrCad_Quest_J = Nothing
+			Me._Identificador_Quest_J = Nothing
+			Me._DataAplica_Quest_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -45,6 +45,13 @@ Partial Public MustInherit Class _QuestionarioPocket
 
 			Protected Sub ClearJoinConditions
 				Me._joinparameter.JoinConditions.Clear
+				Me._NumForm_qtp_J = Nothing
+				Me._Identificador_qtp_J = Nothing
+				Me._UsrCad_qtp_J = Nothing
+				Me._UsrResp_qtp_J = Nothing
+				Me._DataCad_qtp_J = Nothing
+				Me._Obs_qtp_J = Nothing
+				Me._DataImportacao_qtp_J = Nothing
 			End Sub
 	
 			''' <summary>

@@ -807,6 +807,10 @@ Public MustInherit Class _Raca
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_Raca_J = Nothing
+			_Descricao_Raca_J = Nothing
+			_UsrAlt_Raca_J = Nothing
+			_DataAlt_Raca_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

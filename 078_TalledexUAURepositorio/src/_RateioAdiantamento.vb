@@ -1584,6 +1584,21 @@ Public MustInherit Class _RateioAdiantamento
 		Protected Sub  ClearJoinConditions()
 		
 		    Me._joinparameter.JoinConditions.Clear()
+		    Me._Num_RatAdiant_J = Nothing
+		    Me._Empresa_RatAdiant_J = Nothing
+		    Me._Obra_RatAdiant_J = Nothing
+		    Me._NumCapRH_RatAdiant_J = Nothing
+		    Me._DataFolha_RatAdiant_J = Nothing
+		    Me._TipoProcesso_RatAdiant_J = Nothing
+		    Me._NumProc_RatAdiant_J = Nothing
+		    Me._ValorProcesso_RatAdiant_J = Nothing
+		    Me._Porcentual_RatAdiant_J = Nothing
+		    Me._DataPrevistaPgto_RatAdiant_J = Nothing
+		    Me._DataPgto_RatAdiant_J = Nothing
+		    Me._ChequeNominal_RatAdiant_J = Nothing
+		    Me._CodTv_RatAdiant_J = Nothing
+		    Me._ValorTribIrrf_RatAdiant_J = Nothing
+		    Me._CodPesFav_RatAdiant_J = Nothing
 		
 	    End Sub
 	

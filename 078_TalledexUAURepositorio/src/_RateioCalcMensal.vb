@@ -2827,11 +2827,34 @@ Public MustInherit Class _RateioCalcMensal
         End Sub
 
         ''' <summary>
-        ''' Clearing the dictionary also empties the source that the tear-off reads, but the
-        ''' wrapper's cached per-column conditions are not cleared by this call.
+        ''' Clearing the dictionary also empties the source that the tear-off reads, and the
+        ''' wrapper's cached per-column conditions are set back to Nothing by this call too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_RatCalcM_J = Nothing
+            _Empresa_RatCalcM_J = Nothing
+            _Obra_RatCalcM_J = Nothing
+            _NumCapRH_RatCalcM_J = Nothing
+            _DataFolha_RatCalcM_J = Nothing
+            _TipoProcesso_RatCalcM_J = Nothing
+            _NumProc_RatCalcM_J = Nothing
+            _ValorProcesso_RatCalcM_J = Nothing
+            _Porcentual_RatCalcM_J = Nothing
+            _DataPrevistaPgto_RatCalcM_J = Nothing
+            _DataPgto_RatCalcM_J = Nothing
+            _ChequeNominal_RatCalcM_J = Nothing
+            _CodTv_RatCalcM_J = Nothing
+            _ValorTribInss_RatCalcM_J = Nothing
+            _ValorTribIrrf_RatCalcM_J = Nothing
+            _ValorTribFGTS_RatCalcM_J = Nothing
+            _ValorFGTS_RatCalcM_J = Nothing
+            _ValorDepFPAS_RatCalcM_J = Nothing
+            _ValorFgtsD_RatCalcM_J = Nothing
+            _ValorTribFgtsD_RatCalcM_J = Nothing
+            _ValorTribInssD_RatCalcM_J = Nothing
+            _ValorTribIrrfD_RatCalcM_J = Nothing
+            _CodPesFav_RatCalcM_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1043,6 +1043,29 @@ Public MustInherit Class _RateioCalculo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_RatCalc_J = Nothing
+            Me._Empresa_RatCalc_J = Nothing
+            Me._Obra_RatCalc_J = Nothing
+            Me._NumCapRH_RatCalc_J = Nothing
+            Me._DataFolha_RatCalc_J = Nothing
+            Me._TipoProcesso_RatCalc_J = Nothing
+            Me._NumProc_RatCalc_J = Nothing
+            Me._ValorProcesso_RatCalc_J = Nothing
+            Me._Porcentual_RatCalc_J = Nothing
+            Me._DataPrevistaPgto_RatCalc_J = Nothing
+            Me._DataPgto_RatCalc_J = Nothing
+            Me._ChequeNominal_RatCalc_J = Nothing
+            Me._CodTv_RatCalc_J = Nothing
+            Me._ValorTribInss_RatCalc_J = Nothing
+            Me._ValorTribIrrf_RatCalc_J = Nothing
+            Me._ValorTribFGTS_RatCalc_J = Nothing
+            Me._ValorFGTS_RatCalc_J = Nothing
+            Me._ValorDepFPAS_RatCalc_J = Nothing
+            Me._ValorFgtsD_RatCalc_J = Nothing
+            Me._ValorTribFgtsD_RatCalc_J = Nothing
+            Me._ValorTribInssD_RatCalc_J = Nothing
+            Me._ValorTribIrrfD_RatCalc_J = Nothing
+            Me._CodPesFav_RatCalc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

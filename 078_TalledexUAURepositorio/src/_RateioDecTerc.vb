@@ -2256,6 +2256,25 @@ Public MustInherit Class _RateioDecTerc
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_RatDecTerc_J = Nothing
+            _Empresa_RatDecTerc_J = Nothing
+            _Obra_RatDecTerc_J = Nothing
+            _NumCapRH_RatDecTerc_J = Nothing
+            _DataFolha_RatDecTerc_J = Nothing
+            _TipoProcesso_RatDecTerc_J = Nothing
+            _NumProc_RatDecTerc_J = Nothing
+            _ValorProcesso_RatDecTerc_J = Nothing
+            _Porcentual_RatDecTerc_J = Nothing
+            _DataPrevistaPgto_RatDecTerc_J = Nothing
+            _DataPgto_RatDecTerc_J = Nothing
+            _ChequeNominal_RatDecTerc_J = Nothing
+            _CodTv_RatDecTerc_J = Nothing
+            _ValorTribInss_RatDecTerc_J = Nothing
+            _ValorTribIrrf_RatDecTerc_J = Nothing
+            _ValorTribFGTS_RatDecTerc_J = Nothing
+            _ValorFGTS_RatDecTerc_J = Nothing
+            _CodPesFav_RatDecTerc_J = Nothing
+            _ValorDepFPAS_RatDecTerc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _RateioDecTerc.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1270,6 +1270,22 @@ Public MustInherit Class _RateioFerias
 
 		Protected Sub ClearJoinConditions()        
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_RatFer_J = Nothing
+			Me._Empresa_RatFer_J = Nothing
+			Me._Obra_RatFer_J = Nothing
+			Me._NumCapRH_RatFer_J = Nothing
+			Me._NumFer_RatFer_J = Nothing
+			Me._DataAnoAq_RatFer_J = Nothing
+			Me._TipoProcesso_RatFer_J = Nothing
+			Me._NumProc_RatFer_J = Nothing
+			Me._ValorProcesso_RatFer_J = Nothing
+			Me._Porcentual_RatFer_J = Nothing
+			Me._DataPrevistaPgto_RatFer_J = Nothing
+			Me._DataPgto_RatFer_J = Nothing
+			Me._ChequeNominal_RatFer_J = Nothing
+			Me._CodTv_RatFer_J = Nothing
+			Me._ValorTribIrrf_RatFer_J = Nothing
+			Me._CodPesFav_RatFer_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

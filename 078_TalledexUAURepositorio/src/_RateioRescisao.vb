@@ -3112,10 +3112,38 @@ Public MustInherit Class _RateioRescisao
 
         ''' <summary>
         ''' This clears all conditions on the underlying JoinParameter, not just the ones this
-        ''' wrapper cached. The cached _J fields then point at removed conditions.
+        ''' wrapper cached. The cached _J fields are set back to Nothing as well.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_RatRes_J = Nothing
+            Me._Tipo_RatRes_J = Nothing
+            Me._Empresa_RatRes_J = Nothing
+            Me._Obra_RatRes_J = Nothing
+            Me._NumCapRH_RatRes_J = Nothing
+            Me._NumRes_RatRes_J = Nothing
+            Me._TipoProcesso_RatRes_J = Nothing
+            Me._NumProc_RatRes_J = Nothing
+            Me._ValorProcesso_RatRes_J = Nothing
+            Me._Porcentual_RatRes_J = Nothing
+            Me._DataPrevistaPgto_RatRes_J = Nothing
+            Me._DataPgto_RatRes_J = Nothing
+            Me._ChequeNominal_RatRes_J = Nothing
+            Me._CodTv_RatRes_J = Nothing
+            Me._ValorTribInss_RatRes_J = Nothing
+            Me._ValorTribIrrf_RatRes_J = Nothing
+            Me._ValorTribFGTS_RatRes_J = Nothing
+            Me._ValorFGTS_RatRes_J = Nothing
+            Me._ValorDepFPAS_RatRes_J = Nothing
+            Me._ValorTribFGTSD_RatRes_J = Nothing
+            Me._ValorFGTSD_RatRes_J = Nothing
+            Me._ValorFGTSExtrato_RatRes_J = Nothing
+            Me._ValorFGTSAnt_RatRes_J = Nothing
+            Me._ValorFGTSMulta_RatRes_J = Nothing
+            Me._CodPesFav_RatRes_J = Nothing
+            Me._DataRescisao_RatRes_J = Nothing
+            Me._ValorTribInssF_RatRes_J = Nothing
+            Me._ValorTribInssD_RatRes_J = Nothing
         End Sub
 
         ''' <summary>

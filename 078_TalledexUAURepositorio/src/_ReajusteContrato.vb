@@ -482,6 +482,13 @@ Public MustInherit Class _ReajusteContrato
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_rc_J = Nothing
+			_Contrato_rc_J = Nothing
+			_Cod_rc_J = Nothing
+			_Retro_rc_J = Nothing
+			_Freq_rc_J = Nothing
+			_DtCriacao_rc_J = Nothing
+			_Quem_rc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -822,6 +822,14 @@ End Class
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_rcHist_J = Nothing
+		Me._Contrato_rcHist_J = Nothing
+		Me._NumHist_rchist_J = Nothing
+		Me._Cod_rcHist_J = Nothing
+		Me._Retro_rcHist_J = Nothing
+		Me._Freq_rcHist_J = Nothing
+		Me._DtCriacao_rcHist_J = Nothing
+		Me._Quem_rcHist_J = Nothing
 	End Sub
 
 	''' <summary>

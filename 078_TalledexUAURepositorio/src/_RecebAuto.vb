@@ -2159,10 +2159,32 @@ End Class
 		
 		''' <summary>
 		''' Removes every condition from the wrapped JoinParameter. The per-column caches of this
-		''' wrapper still hold the removed conditions afterwards.
+		''' wrapper are also set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_SeuNum_Rea_J = Nothing
+			_Banco_Rea_J = Nothing
+			_NumParcPrc_Rea_J = Nothing
+			_TipoPrc_Rea_J = Nothing
+			_NumParcGerPrc_Rea_J = Nothing
+			_Empresa_rea_J = Nothing
+			_ObraPrc_Rea_J = Nothing
+			_NumVendPrc_Rea_J = Nothing
+			_Agrupado_Rea_J = Nothing
+			_DataEmis_Rea_J = Nothing
+			_ValorPar_Rea_J = Nothing
+			_Status_Rea_J = Nothing
+			_ComRes_Rea_J = Nothing
+			_ValRes_Rea_J = Nothing
+			_DataGera_REa_J = Nothing
+			_NumArq_Rea_J = Nothing
+			_Antecipado_Rea_J = Nothing
+			_StatusCarteira_Rea_J = Nothing
+			_ValDesc_Rea_J = Nothing
+			_ValRecebido_Rea_J = Nothing
+			_ValDescontoCondicional_Rea_J = Nothing
+			_DataLimiteDescCond_Rea_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2395,6 +2395,33 @@ Public MustInherit Class _RecebAutoConfirmado
 		''' </summary>
 		Protected sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._SeuNum_Rea_J = Nothing
+			Me._Banco_Rea_J = Nothing
+			Me._NumParcPrc_Rea_J = Nothing
+			Me._TipoPrc_Rea_J = Nothing
+			Me._NumParcGerPrc_Rea_J = Nothing
+			Me._Empresa_Rea_J = Nothing
+			Me._ObraPrc_Rea_J = Nothing
+			Me._NumVendPrc_Rea_J = Nothing
+			Me._Agrupado_Rea_J = Nothing
+			Me._ValorPar_Rea_J = Nothing
+			Me._Status_Rea_J = Nothing
+			Me._ComRes_Rea_J = Nothing
+			Me._ValRes_Rea_J = Nothing
+			Me._DataGera_REa_J = Nothing
+			Me._NumArq_Rea_J = Nothing
+			Me._Antecipado_Rea_J = Nothing
+			Me._StatusCarteira_Rea_J = Nothing
+			Me._UsrCad_Rea_J = Nothing
+			Me._UsrAlt_Rea_J = Nothing
+			Me._OcorrenciaExclusao_Rea_J = Nothing
+			Me._DataExclusao_Rea_J = Nothing
+			Me._DataEmis_Rea_J = Nothing
+			Me._ValDesc_Rea_J = Nothing
+			Me._StatusConstrugiro_Rea_J = Nothing
+			Me._NumBol_Rea_J = Nothing
+			Me._ValDescontoCondicional_Rea_J = Nothing
+			Me._DataLimiteDescCond_Rea_J = Nothing
 		End Sub
 
 		

@@ -2603,11 +2603,34 @@ Public MustInherit Class _RecebePgto
 			End Sub
 
 			''' <summary>
-			''' Empties the join conditions of this alias. The cached per-column fields are not
-			''' cleared, so a clause that is still held keeps returning the removed conditions.
+			''' Empties the join conditions of this alias and sets the cached per-column fields
+			''' of this clause back to Nothing.
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Empresa_rpg_J = Nothing
+				Me._NumReceb_Rpg_J = Nothing
+				Me._Tipo_Rpg_J = Nothing
+				Me._NumCont_Rpg_J = Nothing
+				Me._BancoChq_Rpg_J = Nothing
+				Me._AgenciaChq_Rpg_J = Nothing
+				Me._ContaChq_Rpg_J = Nothing
+				Me._ProrrogaChq_Rpg_J = Nothing
+				Me._Cheque_Rpg_J = Nothing
+				Me._DataCad_Rpg_J = Nothing
+				Me._Valor_Rpg_J = Nothing
+				Me._DescTit_Rpg_J = Nothing
+				Me._UserResp_Rpg_J = Nothing
+				Me._User_Rpg_J = Nothing
+				Me._Status_Rpg_J = Nothing
+				Me._BancoDep_Rpg_J = Nothing
+				Me._DataDep_Rpg_J = Nothing
+				Me._AgenciaDep_Rpg_J = Nothing
+				Me._ContaDep_Rpg_J = Nothing
+				Me._NumDep_Rpg_J = Nothing
+				Me._DataDev_Rpg_J = Nothing
+				Me._Cliente_Rpg_J = Nothing
+				Me._DataConciliacao_Rpg_J = Nothing
 			End Sub
 
 			''' <summary>

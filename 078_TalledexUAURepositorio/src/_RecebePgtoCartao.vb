@@ -1054,10 +1054,26 @@ Public MustInherit Class _RecebePgtoCartao
 
         ''' <summary>
         ''' Empties the dictionary the tear-offs search, so the next tear-off read creates and
-        ''' adds a fresh condition. The cached _J fields of this instance are not reset.
+        ''' adds a fresh condition. The cached _J fields of this instance are reset too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumReceb_rpc_J = Nothing
+            Me._Tipo_rpc_J = Nothing
+            Me._NumCont_rpc_J = Nothing
+            Me._Empresa_rpc_J = Nothing
+            Me._Conta_rpc_J = Nothing
+            Me._Banco_rpc_J = Nothing
+            Me._NumTerminal_rpc_J = Nothing
+            Me._NSU_rpc_J = Nothing
+            Me._NumReferencia_rpc_J = Nothing
+            Me._CodAutorizacao_rpc_J = Nothing
+            Me._ValorTaxaCartao_rpc_J = Nothing
+            Me._Modalidade_rpc_J = Nothing
+            Me._TotalParcelas_rpc_J = Nothing
+            Me._NumResumoVenda_rpc_J = Nothing
+            Me._EntSai_Rpc_J = Nothing
+            Me._NumEs_Rpc_J = Nothing
         End Sub
 
         ''' <summary>
@@ -1119,9 +1135,8 @@ Public MustInherit Class _RecebePgtoCartao
 
         Public ReadOnly Property NumReceb_rpc() As JoinCondition
             Get
-                ' The cache belongs to this JoinClause instance. After ClearJoinConditions
-                ' these fields still hold the removed conditions, so take a new instance from
-                ' Joins(alias) before reading them again.
+                ' The cache belongs to this JoinClause instance. ClearJoinConditions sets
+                ' these fields back to Nothing, so the next read registers a new condition.
                 If _NumReceb_rpc_J Is Nothing Then
                     _NumReceb_rpc_J = TearOff.NumReceb_rpc
                 End If

@@ -92,12 +92,56 @@ Partial Public MustInherit Class _RecebePgtoDiv
         End Sub
 		
 		''' <summary>
-		''' Only the shared dictionary is emptied. The per-column fields of this class keep the
-		''' references they already hold, and the properties return those cached objects without
-		''' looking in the dictionary again.
+		''' The shared dictionary is emptied and the per-column fields of this class are set
+		''' back to Nothing, so the properties look in the dictionary again.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_Rpd_J = Nothing
+            Me._NumReceb_Rpd_J = Nothing
+            Me._TipoRpg_Rpd_J = Nothing
+            Me._NumCont_Rpd_J = Nothing
+            Me._NumParc_Rpd_J = Nothing
+            Me._NumVend_Rpd_J = Nothing
+            Me._Obra_Rpd_J = Nothing
+            Me._ParcType_Rpd_J = Nothing
+            Me._Tipo_Rpd_J = Nothing
+            Me._NumParcGer_Rpd_J = Nothing
+            Me._PercentValor_Rpd_J = Nothing
+            Me._PercentPrinc_Rpd_J = Nothing
+            Me._PercentCorr_Rpd_J = Nothing
+            Me._PercentJurComp_Rpd_J = Nothing
+            Me._PercentJurAtr_Rpd_J = Nothing
+            Me._PercentMultaAtr_Rpd_J = Nothing
+            Me._PercentAcres_Rpd_J = Nothing
+            Me._PercentDesc_Rpd_J = Nothing
+            Me._Cap_Rpd_J = Nothing
+            Me._PercentCorrAtr_Rpd_J = Nothing
+            Me._CapCorrecaoAtr_Rpd_J = Nothing
+            Me._CapJuros_Rpd_J = Nothing
+            Me._CapCorrecao_Rpd_J = Nothing
+            Me._CapMulta_Rpd_J = Nothing
+            Me._CapJurosAtr_Rpd_J = Nothing
+            Me._CapAcrescimo_Rpd_J = Nothing
+            Me._CapDesconto_Rpd_J = Nothing
+            Me._PercentDescAntec_Rpd_J = Nothing
+            Me._CapDescontoAntec_Rpd_J = Nothing
+            Me._PercentJurCompEmb_Rpd_J = Nothing
+            Me._PercentCorrEmb_Rpd_J = Nothing
+            Me._PercentTaxaBol_Rpd_J = Nothing
+            Me._CapTaxaBol_Rpd_J = Nothing
+            Me._ObraFiscal_Rpd_J = Nothing
+            Me._PercentDescontoCusta_Rpd_J = Nothing
+            Me._CapDescontoCusta_Rpd_J = Nothing
+            Me._PercentDescontoImposto_Rpd_J = Nothing
+            Me._HistLancRec_Rpd_J = Nothing
+            Me._CapRepasse_Rpd_J = Nothing
+            Me._DataContabil_Rpd_J = Nothing
+            Me._ValorPrincipalPrice_rpd_J = Nothing
+            Me._ValorJurosPrice_rpd_J = Nothing
+            Me._CapDescontoCondicional_rpd_J = Nothing
+            Me._PercentDescontoCondicional_rpd_J = Nothing
+            Me._NumMdr_Rpd_J = Nothing
 		End Sub	
         
         ''' <summary>

@@ -26,6 +26,36 @@ Partial Public MustInherit Class _RecebePgtoDivEstorno
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_rpde_J = Nothing
+            Me._NumReceb_rpde_J = Nothing
+            Me._TipoRpg_rpde_J = Nothing
+            Me._NumCont_rpde_J = Nothing
+            Me._NumParc_rpde_J = Nothing
+            Me._NumVend_rpde_J = Nothing
+            Me._Obra_rpde_J = Nothing
+            Me._ParcType_rpde_J = Nothing
+            Me._Tipo_rpde_J = Nothing
+            Me._NumParcGer_rpde_J = Nothing
+            Me._Cap_rpde_J = Nothing
+            Me._CapCorrecaoAtr_rpde_J = Nothing
+            Me._CapJuros_rpde_J = Nothing
+            Me._CapCorrecao_rpde_J = Nothing
+            Me._CapMulta_rpde_J = Nothing
+            Me._CapJurosAtr_rpde_J = Nothing
+            Me._CapAcrescimo_rpde_J = Nothing
+            Me._CapDesconto_rpde_J = Nothing
+            Me._CapDescontoAntec_rpde_J = Nothing
+            Me._CapTaxaBol_rpde_J = Nothing
+            Me._CapDescontoCusta_rpde_J = Nothing
+            Me._CapRepasse_rpde_J = Nothing
+            Me._HistLancRec_rpde_J = Nothing
+            Me._DataContabil_rpde_J = Nothing
+            Me._DataVenci_rpde_J = Nothing
+            Me._DataRec_rpde_J = Nothing
+            Me._TotParcGrupo_rpde_J = Nothing
+            Me._DataCad_rpde_J = Nothing
+            Me._UsrCad_rpde_J = Nothing
+            Me._CapDescontoCondicional_rpde_J = Nothing
         End Sub
 
         ''' <summary>

@@ -357,6 +357,11 @@ Public MustInherit Class _ReceberRecebidaObras
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumRrcp_rrco_J = Nothing
+            _Empresa_rrco_J = Nothing
+            _Obra_rrco_J = Nothing
+            _MesFechadoContabilidade_rrco_J = Nothing
+            _ProcessamentoCompleto_rrco_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -891,6 +891,17 @@ Public MustInherit Class _ReceberRecebidaParam
 			Protected Sub ClearJoinConditions()
 				
 				_joinparameter.JoinConditions.Clear()
+				_Num_rrcp_J = Nothing
+				_DataVisao_rrcp_J = Nothing
+				_DataCalculo_rrcp_J = Nothing
+				_OcultarCustas_rrcp_J = Nothing
+				_Antecipacao_rrcp_J = Nothing
+				_StatusPorDataConciliacao_rrcp_J = Nothing
+				_BuscarParcRecDeVendasCanceladas_rrcp_J = Nothing
+				_DataCancelamentoComoDataCalculo_rrcp_J = Nothing
+				_NomeTabela_rrcp_J = Nothing
+				_DataCad_rrcp_J = Nothing
+				_UsrCad_rrcp_J = Nothing
 
 			End Sub
 

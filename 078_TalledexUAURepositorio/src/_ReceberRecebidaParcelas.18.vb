@@ -112,12 +112,105 @@ Me._joinparameter.ClearResultColumnFromJoinedTable()
 End Sub
 
 ''' <summary>
-''' This clears the stored conditions directly. The cached _..._J fields below are not
-''' reset, so a property read before the clear keeps returning its earlier JoinCondition
-''' object.
+''' This clears the stored conditions directly and sets the cached _..._J fields below
+''' back to Nothing, so a property read after the clear registers a new JoinCondition.
 ''' </summary>
 Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
+Me._Num_rrc_J = Nothing
+Me._Empresa_prc_J = Nothing
+Me._Obra_Prc_J = Nothing
+Me._NumVend_prc_J = Nothing
+Me._ValorCorrecao_prcVenda_J = Nothing
+Me._ValorCorrecaoAtr_prcVenda_J = Nothing
+Me._ValorJurosParc_prcVenda_J = Nothing
+Me._ValorMulta_prcVenda_J = Nothing
+Me._ValorJuros_prcVenda_J = Nothing
+Me._ValorAcres_prcVenda_J = Nothing
+Me._ValorDesconto_prcVenda_J = Nothing
+Me._VlrDescAdiant_prcVenda_J = Nothing
+Me._ValDescontoCusta_prc_J = Nothing
+Me._ValDescontoImposto_prc_J = Nothing
+Me._VlCorrecaoEmb_prcVenda_J = Nothing
+Me._ValorResiduo_Prc_J = Nothing
+Me._Valor_PrcVenda_J = Nothing
+Me._Tipo_Prc_J = Nothing
+Me._NumParc_prc_J = Nothing
+Me._NumParcGer_prc_J = Nothing
+Me._IdxReaj_Prc_J = Nothing
+Me._Multa_ven_J = Nothing
+Me._MultaFracionada_ven_J = Nothing
+Me._Juros_ven_J = Nothing
+Me._ComoParc_Prc_J = Nothing
+Me._TotParc_Prc_J = Nothing
+Me._ValorTaxaBol_Prc_J = Nothing
+Me._JurosParc_Prc_J = Nothing
+Me._AmortParc_Prc_J = Nothing
+Me._GrupoIdx_Prc_J = Nothing
+Me._Data_Prc_J = Nothing
+Me._DataCad_ven_J = Nothing
+Me._Data_ven_J = Nothing
+Me._DataCancel_ven_J = Nothing
+Me._DataCessao_ven_J = Nothing
+Me._DtIdxParc_Prc_J = Nothing
+Me._DtJurParc_Prc_J = Nothing
+Me._DataPror_prc_J = Nothing
+Me._DtParc_Prc_J = Nothing
+Me._BegEndParc_Prc_J = Nothing
+Me._CobrarMulta_prc_J = Nothing
+Me._CobrarCorrecao_prc_J = Nothing
+Me._CobrarJurosAtr_prc_J = Nothing
+Me._ValPrincipalReal_PrcVenda_J = Nothing
+Me._ValJurosReal_PrcVenda_J = Nothing
+Me._Cliente_Prc_J = Nothing
+Me._NomeCliente_ven_J = Nothing
+Me._Calculado_ven_J = Nothing
+Me._TIPO_ven_J = Nothing
+Me._Cap_Prc_J = Nothing
+Me._CapCorrecaoAtr_Prc_J = Nothing
+Me._CapJuros_Prc_J = Nothing
+Me._CapCorrecao_Prc_J = Nothing
+Me._CapMulta_Prc_J = Nothing
+Me._CapJurosAtr_Prc_J = Nothing
+Me._CapAcrescimo_Prc_J = Nothing
+Me._CapDesconto_Prc_J = Nothing
+Me._CapDescontoAntec_Prc_J = Nothing
+Me._CapTaxaBol_prc_J = Nothing
+Me._CapDescontoCusta_prc_J = Nothing
+Me._ObraFiscal_Ven_J = Nothing
+Me._ValorTot_Ven_J = Nothing
+Me._VlrVendLiq_Ven_J = Nothing
+Me._ValorDeposito_Venda_J = Nothing
+Me._AntecipaJurosLinear_ven_J = Nothing
+Me._PeriodoMesReajuste_ven_J = Nothing
+Me._ZerarCorrecaoNegativa_ven_J = Nothing
+Me._JuroAtrasoMensal_ven_J = Nothing
+Me._CapRepasse_Prc_J = Nothing
+Me._CorrecaoCrescente_ven_J = Nothing
+Me._Data_Dep_J = Nothing
+Me._SPEDPisCofins_ven_J = Nothing
+Me._ValProvisaoCurto_Ven_J = Nothing
+Me._ValProvisaoLongo_Ven_J = Nothing
+Me._CorrecaoAtrasoPerson_ven_J = Nothing
+Me._VlrPrincipal_PrcVenda_J = Nothing
+Me._PorcSegJuros_prc_J = Nothing
+Me._DataSegJuros_prc_J = Nothing
+Me._CarenciaAtraso_prc_J = Nothing
+Me._CarenciaAtrasoCorrecao_prc_J = Nothing
+Me._CobrarJurosProRata_prc_J = Nothing
+Me._CobrarJurosProRataPrimeiroMes_prc_J = Nothing
+Me._StatusVenda_ven_J = Nothing
+Me._JurosAnual_ven_J = Nothing
+Me._PeriodoMesJuros_ven_J = Nothing
+Me._ParcelaReceberExcluidaVendaCancelada_prc_J = Nothing
+Me._VlrDistDescAntecipAVP_J = Nothing
+Me._DataProrrogacao_Prc_J = Nothing
+Me._NumCtp_Prc_J = Nothing
+Me._DataCad_Prc_J = Nothing
+Me._DataIniPeriodoAluguel_Prc_J = Nothing
+Me._FechouVenda_prc_J = Nothing
+Me._DataCadastro_prc_J = Nothing
+Me._DataVisao_prc_J = Nothing
 End Sub
 
 ''' <summary>

@@ -11,8 +11,9 @@ Partial Public MustInherit Class _Recebidas
         ''' <summary>
         ''' Each property in this region caches its condition in a private _..._J field on first
         ''' read. From then on it returns that same object, and TearOff is consulted only on
-        ''' that first read. Nothing here ever clears the fields, so changes made to a returned
-        ''' condition persist for every later reader of the same JoinClause.
+        ''' that first read. Until ClearJoinConditions sets the fields back to Nothing,
+        ''' changes made to a returned condition persist for every later reader of the same
+        ''' JoinClause.
         ''' </summary>
         Public ReadOnly Property ValorConf_Rec() As Talledex.UAU.DAL.JoinCondition
             Get

@@ -674,6 +674,9 @@ Partial Public MustInherit Class _RecebidasPontuacaoCampanha
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rpc_J = Nothing
+            Me._NumRpd_rpc_J = Nothing
+            Me._NumCd_rpc_J = Nothing
         End Sub
 
         ''' <summary>

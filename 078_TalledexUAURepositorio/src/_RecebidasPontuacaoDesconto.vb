@@ -1272,6 +1272,16 @@ Public MustInherit Class _RecebidasPontuacaoDesconto
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rpd_J = Nothing
+            Me._Empresa_rpd_J = Nothing
+            Me._NumVend_rpd_J = Nothing
+            Me._Obra_rpd_J = Nothing
+            Me._NumParc_rpd_J = Nothing
+            Me._ParcType_rpd_J = Nothing
+            Me._TipoRec_rpd_J = Nothing
+            Me._NumParcGer_rpd_J = Nothing
+            Me._GrupoDesconto_rpd_J = Nothing
+            Me._Recebimento_rpd_J = Nothing
         End Sub
 
         ''' <summary>

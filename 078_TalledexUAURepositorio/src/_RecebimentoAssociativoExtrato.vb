@@ -495,6 +495,11 @@ Public MustInherit Class _RecebimentoAssociativoExtrato
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Banco_rae_J = Nothing
+            _CodigoLancameno_rae_J = Nothing
+            _DescricaoLancamento_rae_J = Nothing
+            _CreditoDebito_rae_J = Nothing
+            _ID_rae_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2262,6 +2262,25 @@ Public MustInherit Class _ReconhecimentoControleFinanceiro
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpresaEs_rcf_J = Nothing
+			Me._BancoEs_rcf_J = Nothing
+			Me._ContaEs_rcf_J = Nothing
+			Me._NumEs_rcf_J = Nothing
+			Me._EntSaiEs_rcf_J = Nothing
+			Me._ControleFinanceiroReconhecido_rcf_J = Nothing
+			Me._NumRJO_rcf_J = Nothing
+			Me._VendaParcelaGerada_rcf_J = Nothing
+			Me._EmpVendaOrigem_rcf_J = Nothing
+			Me._ObraVendaOrigem_rcf_J = Nothing
+			Me._NumVendaOrigem_rcf_J = Nothing
+			Me._EmpVendaGerada_rcf_J = Nothing
+			Me._ObraVendaGerada_rcf_J = Nothing
+			Me._NumVendaGerada_rcf_J = Nothing
+			Me._TipoParcVendaGerada_rcf_J = Nothing
+			Me._NumParcVendaGerada_rcf_J = Nothing
+			Me._NumParcGerVendaGerada_J = Nothing
+			Me._UsrCad_rcf_J = Nothing
+			Me._DataCad_rcf_J = Nothing
 		End Sub
 
 		''' <summary>

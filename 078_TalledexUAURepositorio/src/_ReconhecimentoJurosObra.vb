@@ -2171,6 +2171,25 @@ Public MustInherit Class _ReconhecimentoJurosObra
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_RJO_J = Nothing
+            _NU_CNPJ_AGRUPADOR_RJO_J = Nothing
+            _NU_CNPJ_CONSTRUTORA_RJO_J = Nothing
+            _NU_APF_RJO_J = Nothing
+            _NO_EMPREENDIMENTO_RJO_J = Nothing
+            _NU_CPF_CNPJ_MUTUARIO_RJO_J = Nothing
+            _NO_MUTUARIO_RJO_J = Nothing
+            _NU_CONTRATO_RJO_J = Nothing
+            _DT_VENCIMENTO_RJO_J = Nothing
+            _DT_PAGAMENTO_RJO_J = Nothing
+            _DT_REMESSA_RJO_J = Nothing
+            _VR_PAGO_RJO_J = Nothing
+            _NU_CONTA_CORRENTE_RJO_J = Nothing
+            _NO_OPERACAO_J = Nothing
+            _UsrCad_RJO_J = Nothing
+            _DataCad_RJO_J = Nothing
+            _Ativo_RJO_J = Nothing
+            _UsrAtInat_RJO_J = Nothing
+            _DataAtInat_RJO_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

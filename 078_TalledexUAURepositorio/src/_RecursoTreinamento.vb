@@ -1140,6 +1140,13 @@ Public MustInherit Class _RecursoTreinamento
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumSol_RecTre_J = Nothing
+            Me._NumTipRec_RecTre_J = Nothing
+            Me._Utilizado_RecTre_J = Nothing
+            Me._Qtde_RecTre_J = Nothing
+            Me._ValPrecoUnit_RecTre_J = Nothing
+            Me._Emp_RecTre_J = Nothing
+            Me._Anexos_RecTre_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

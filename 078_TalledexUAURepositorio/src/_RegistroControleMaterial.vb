@@ -2706,6 +2706,25 @@ Partial Public MustInherit Class _RegistroControleMaterial
        ''' </summary>
        Protected Overloads Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._Num_ContMat_J = Nothing
+           Me._ResRec_ContMat_J = Nothing
+           Me._Cod_ContMat_J = Nothing
+           Me._Obra_ContMat_J = Nothing
+           Me._CodFornecedor_ContMat_J = Nothing
+           Me._Aprovado_ContMat_J = Nothing
+           Me._NotaFiscal_ContMat_J = Nothing
+           Me._DtRegistro_ContMat_J = Nothing
+           Me._IdenTLocal_ContMat_J = Nothing
+           Me._DtCad_ContMat_J = Nothing
+           Me._UsrAlt_ContMat_J = Nothing
+           Me._DtAlt_ContMat_J = Nothing
+           Me._UsrCad_ContMat_J = Nothing
+           Me._CodResp_ContMat_J = Nothing
+           Me._Emp_ContMat_J = Nothing
+           Me._Anexos_ContMat_J = Nothing
+           Me._TipoOrigem_ContMat_J = Nothing
+           Me._Origem_ContMat_J = Nothing
+           Me._Entregue_ContMat_J = Nothing
 	End Sub
 
        Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2214,11 +2214,29 @@ Public MustInherit Class _RegistroControleServico
         End Sub
 
         ''' <summary>
-        ''' Removing all conditions also leaves the cached per-column conditions of this clause
-        ''' pointing at entries no longer in the join.
+        ''' Removing all conditions also sets the cached per-column conditions of this clause
+        ''' back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_ContServ_J = Nothing
+            Me._CodServico_ContServ_J = Nothing
+            Me._Obra_ContServ_J = Nothing
+            Me._LocalRegistro_ContServ_J = Nothing
+            Me._DtAbertura_ContServ_J = Nothing
+            Me._DtFechar_ContServ_J = Nothing
+            Me._Aprovado_ContServ_J = Nothing
+            Me._Responsavel_ContServ_J = Nothing
+            Me._Anotacao_ContServ_J = Nothing
+            Me._UsrCad_ContServ_J = Nothing
+            Me._DtCad_ContServ_J = Nothing
+            Me._UsrAlt_ContServ_J = Nothing
+            Me._DtAlt_ContServ_J = Nothing
+            Me._CodResp_ContServ_J = Nothing
+            Me._Emp_ContServ_J = Nothing
+            Me._Anexos_ContServ_J = Nothing
+            Me._TipoOrigem_ContServ_J = Nothing
+            Me._Origem_ContServ_J = Nothing
         End Sub
 
 

@@ -2922,11 +2922,35 @@ Public MustInherit Class _RegistroNaoConformidade
 		End Sub
 
 		''' <summary>
-		''' This clears the JoinParameter's conditions. Fields already cached in this wrapper still
-		''' refer to the removed conditions.
+		''' This clears the JoinParameter's conditions. Fields cached in this wrapper are also set
+		''' back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_RNConf_J = Nothing
+			Me._DtOcorrencia_RNConf_J = Nothing
+			Me._Local_RNConf_J = Nothing
+			Me._Descri_RNConf_J = Nothing
+			Me._Responsavel_RNConf_J = Nothing
+			Me._EncaminharReg_RNConf_J = Nothing
+			Me._Processo_RNConf_J = Nothing
+			Me._Onde_RNConf_J = Nothing
+			Me._UsrCad_RNConf_J = Nothing
+			Me._DtCad_RNConf_J = Nothing
+			Me._UsrAlt_RNConf_J = Nothing
+			Me._DtAlt_RNConf_J = Nothing
+			Me._NumRelatorio_RNConf_J = Nothing
+			Me._TipoApontamento_RNConf_J = Nothing
+			Me._CodResp_RNConf_J = Nothing
+			Me._Emp_RNConf_J = Nothing
+			Me._Anexos_RNConf_J = Nothing
+			Me._NumNConfPai_RnConf_J = Nothing
+			Me._Concluida_RNConf_J = Nothing
+			Me._UsrConcluiu_RNConf_J = Nothing
+			Me._DtConcluiu_RNConf_J = Nothing
+			Me._CodCateg_RNConf_J = Nothing
+			Me._NumVtwf_RNConf_J = Nothing
+			Me._Origem_RNConf_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -829,11 +829,23 @@ Public MustInherit Class _RegistroRecebiveisContrato
         End Sub
 
         ''' <summary>
-        ''' The _J fields are not reset here. A JoinClause used after this call returns its cached
-        ''' conditions even though they are no longer in the JoinParameter.
+        ''' The _J fields are set back to Nothing here, so a column property read after this call
+        ''' registers a new condition in the JoinParameter.
         ''' </summary>
         Protected Sub ClearJoinConditions() 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rrc_J = Nothing
+            Me._RefExtEmpreendimento_rrc_J = Nothing
+            Me._RefExtContrato_rrc_J = Nothing
+            Me._DataCad_rrc_J = Nothing
+            Me._UserCad_rrc_J = Nothing
+            Me._TipoOperacao_rrc_J = Nothing
+            Me._PayloadBody_rrc_J = Nothing
+            Me._PayloadResponse_rrc_J = Nothing
+            Me._PayloadBodyCompleto_rrc_J = Nothing
+            Me._Empresa_rrc_J = Nothing
+            Me._Obra_rrc_J = Nothing
+            Me._NumVenda_rrc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As Operand = Global.Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

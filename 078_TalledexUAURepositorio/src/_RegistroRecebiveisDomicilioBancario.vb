@@ -1703,10 +1703,20 @@ Public MustInherit Class _RegistroRecebiveisDomicilioBancario
 	
 		''' <summary>
 		''' Removes every condition of this join, including those added through the tear-off
-		''' properties. Those properties keep returning their cached objects after this call.
+		''' properties, and sets the fields those properties cache back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear() 
+			_Num_rrdb_J = Nothing
+			_RefExtDomicilio_rrdb_J = Nothing
+			_DataCad_rrdb_J = Nothing
+			_UsrCad_rrdb_J = Nothing
+			_Empresa_rrdb_J = Nothing
+			_NumPcb_rrdb_J = Nothing
+			_PayloadBody_rrdb_J = Nothing
+			_PayloadResponse_rrdb_J = Nothing
+			_TipoOperacao_rrdb_J = Nothing
+			_PayloadBodyCompleto_rrdb_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -1630,6 +1630,16 @@ End Function
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rre_J = Nothing
+            Me._RefExtEmpreendimento_rre_J = Nothing
+            Me._DataCad_rre_J = Nothing
+            Me._UsrCad_rre_J = Nothing
+            Me._Status_rre_J = Nothing
+            Me._NumMapaConfigEmp_rre_J = Nothing
+            Me._PayloadBody_rre_J = Nothing
+            Me._PayloadResponse_rre_J = Nothing
+            Me._TipoOperacao_rre_J = Nothing
+            Me._PayloadBodyCompleto_rre_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -935,6 +935,14 @@ Public MustInherit Class _RegistroRecebiveisMutuario
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_rrm_J = Nothing
+			_TipoOperacao_rrm_J = Nothing
+			_DataCad_rrm_J = Nothing
+			_UserCad_rrm_J = Nothing
+			_CodPes_rrm_J = Nothing
+			_PayloadBody_rrm_J = Nothing
+			_PayloadResponse_rrm_J = Nothing
+			_PayloadBodyCompleto_rrm_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

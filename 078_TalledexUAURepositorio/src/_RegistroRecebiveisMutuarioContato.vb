@@ -674,6 +674,14 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_rrmc_J = Nothing
+			Me._TipoOperacao_rrmc_J = Nothing
+			Me._DataCad_rrmc_J = Nothing
+			Me._UserCad_rrmc_J = Nothing
+			Me._CodPes_rrmc_J = Nothing
+			Me._RefExtContato_rrmc_J = Nothing
+			Me._PayloadBody_rrmc_J = Nothing
+			Me._PayloadResponse_rrmc_J = Nothing
 		End Sub
 
 		Public Sub ClearResultColumn()

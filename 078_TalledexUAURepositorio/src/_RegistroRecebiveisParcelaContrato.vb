@@ -1129,11 +1129,20 @@ Public MustInherit Class _RegistroRecebiveisParcelaContrato
         #Region "JoinClause JoinConditions"
 
         ''' <summary>
-        ''' Clears every condition on the join, including those created through the tear-off, while
-        ''' the cached _J fields on this clause keep their references.
+        ''' Clears every condition on the join, including those created through the tear-off, and
+        ''' sets the cached _J fields on this clause back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_rpc_J = Nothing
+            _RefExtEmpreendimento_rpc_J = Nothing
+            _RefExtContrato_rpc_J = Nothing
+            _DataCad_rpc_J = Nothing
+            _UserCad_rpc_J = Nothing
+            _TipoOperacao_rpc_J = Nothing
+            _PayloadBody_rpc_J = Nothing
+            _PayloadResponse_rpc_J = Nothing
+            _PayloadBodyCompleto_rpc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal  Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

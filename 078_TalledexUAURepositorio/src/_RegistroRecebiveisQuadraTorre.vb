@@ -1427,6 +1427,15 @@ Public MustInherit Class _RegistroRecebiveisQuadraTorre
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rrqt_J = Nothing
+            Me._DataCad_rrqt_J = Nothing
+            Me._UsrCad_rrqt_J = Nothing
+            Me._PayloadBody_rrqt_J = Nothing
+            Me._PayloadResponse_rrqt_J = Nothing
+            Me._TipoOperacao_rrqt_J = Nothing
+            Me._NumQTEmpreendimento_rrqt_J = Nothing
+            Me._RefExtEmpreendimento_rrqt_J = Nothing
+            Me._PayloadBodyCompleto_rrpt_J = Nothing
         End Sub
 
         Public Function AddJoinCondition( FromJoinClause as JoinClause, ColumnParameter As UAUADODB.Parameter,

@@ -859,6 +859,17 @@ Public MustInherit Class _RegistroRecebiveisUnidade
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rru_J = Nothing
+            Me._DataCad_rru_J = Nothing
+            Me._UsrCad_rru_J = Nothing
+            Me._EmpresaUnid_rru_J = Nothing
+            Me._NumProdUnid_rru_J = Nothing
+            Me._NumPerUnid_rru_J = Nothing
+            Me._PayloadBody_rru_J = Nothing
+            Me._PayloadResponse_rru_J = Nothing
+            Me._TipoOperacao_rru_J = Nothing
+            Me._RefExtEmpreendimento_rru_J = Nothing
+            Me._PayloadBodyCompleto_rru_J = Nothing
         End Sub
 
         Private _Num_rru_J As JoinCondition = Nothing

@@ -1150,6 +1150,14 @@ Partial Public MustInherit Class _RegistroRecebiveisVinculoContratoMutuario
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()	
+			_Num_rrvcm_J = Nothing
+			_DataCad_rrmc_J = Nothing
+			_UserCad_rrmc_J = Nothing
+			_CodPes_rrmc_J = Nothing
+			_RefExtEmpreendimento_rrmc_J = Nothing
+			_RefExtContrato_rrmc_J = Nothing
+			_PayloadBody_rrmc_J = Nothing
+			_PayloadResponse_rrmc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

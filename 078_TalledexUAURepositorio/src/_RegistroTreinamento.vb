@@ -1381,6 +1381,14 @@ Public MustInherit Class _RegistroTreinamento
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumSol_RegTre_J = Nothing
+            _Instrutor_RegTre_J = Nothing
+            _DtInicio_RegTre_J = Nothing
+            _DtFim_RegTre_J = Nothing
+            _CargaHor_RegTre_J = Nothing
+            _Observacao_RegTre_J = Nothing
+            _Emp_RegTre_J = Nothing
+            _Anexos_RegTre_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1410,6 +1410,13 @@ End Sub
 ''' </summary>
 Protected Sub ClearJoinConditions()
 _joinparameter.JoinConditions.Clear()
+_ID_rap_J = Nothing
+_IDarp_rap_J = Nothing
+_NumeroLinha_rap_J = Nothing
+_TipoRegistro_rap_J = Nothing
+_RegistroCompleto_rap_J = Nothing
+_StatusProcessamento_rap_J = Nothing
+_Observacao_rap_J = Nothing
 End Sub
 
  

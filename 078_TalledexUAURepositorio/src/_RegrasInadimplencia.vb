@@ -1003,6 +1003,14 @@ Public MustInherit Class _RegrasInadimplencia
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_rin_J = Nothing
+			Me._DescRegraInad_rin_J = Nothing
+			Me._NumInt_rin_J = Nothing
+			Me._UsrCad_rin_J = Nothing
+			Me._DtCad_rin_J = Nothing
+			Me._UsrAlt_rin_J = Nothing
+			Me._DtAlt_rin_J = Nothing
+			Me._Ativo_rin_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition( _

@@ -1309,6 +1309,15 @@ Public MustInherit Class _RegrasInadimplenciaConfig
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_ric_J = Nothing
+			_IdRin_ric_J = Nothing
+			_JSON_ric_J = Nothing
+			_UsrCad_ric_J = Nothing
+			_DtCad_ric_J = Nothing
+			_UsrAlt_ric_J = Nothing
+			_DtAlt_ric_J = Nothing
+			_Ativo_ric_J = Nothing
+			_IdConfigUau_ric_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1142,10 +1142,19 @@ Public MustInherit Class _RegrasSenhaUAU
 
         ''' <summary>
         ''' Removes every join condition from the shared JoinParameter. The cached _J fields of
-        ''' this clause are not reset here.
+        ''' this clause are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_RgrShUau_J = Nothing
+            Me._TamanhoMinimo_RgrShUau_J = Nothing
+            Me._SenhaForte_RgrShUau_J = Nothing
+            Me._QtdeHistorico_RgrShUau_J = Nothing
+            Me._DiasExpiracao_RgrShUau_J = Nothing
+            Me._InativarUsuario_RgrShUau_J = Nothing
+            Me._MetodoLogin_RgrShUau_J = Nothing
+            Me._DominioAD_RgrShUau_J = Nothing
+            Me._LoginAutomatico_RgrShUau_J = Nothing
         End Sub
 
         ''' <summary>

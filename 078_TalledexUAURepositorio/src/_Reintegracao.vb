@@ -1660,6 +1660,17 @@ Public MustInherit Class _Reintegracao
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumCapRH_Reint_J = Nothing
+			Me._NumReint_Reint_J = Nothing
+			Me._TipoReintegracao_Reint_J = Nothing
+			Me._NumProcesso_Reint_J = Nothing
+			Me._LeiAnistia_Reint_J = Nothing
+			Me._DataRetorno_Reint_J = Nothing
+			Me._DataEfeito_Reint_J = Nothing
+			Me._UsrAlt_Reint_J = Nothing
+			Me._DataAlt_Reint_J = Nothing
+			Me._CAPEstorno_Reint_J = Nothing
+			Me._Observacao_Reint_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

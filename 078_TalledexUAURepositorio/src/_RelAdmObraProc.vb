@@ -1219,6 +1219,13 @@ Public MustInherit Class _RelAdmObraProc
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_RelProc_J = Nothing
+            Me._ObraProc_RelProc_J = Nothing
+            Me._NumProc_RelProc_J = Nothing
+            Me._NumParc_RelProc_J = Nothing
+            Me._NumNfe_RelProc_J = Nothing
+            Me._ObraRelAdm_RelProc_J = Nothing
+            Me._NumRelAdm_RelProc_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1149,6 +1149,15 @@ Public MustInherit Class _RelAdmObraProcVinc
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_RelProcVinc_J = Nothing
+		_ObraProc_RelProcVinc_J = Nothing
+		_NumProc_RelProcVinc_J = Nothing
+		_NumParc_RelProcVinc_J = Nothing
+		_NumNfe_RelProcVinc_J = Nothing
+		_ObraRelAdm_RelProcVinc_J = Nothing
+		_NumRelAdm_RelProcVinc_J = Nothing
+		_NumProcVinc_ProcParVinc_J = Nothing
+		_NumParcProcVinc_ProcParVinc_J = Nothing
 	End Sub
 
 	

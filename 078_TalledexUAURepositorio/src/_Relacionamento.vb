@@ -884,6 +884,12 @@ Public Class AggregateClause
 			
 	    Protected Sub ClearJoinConditions()	
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_rlc_J = Nothing
+			Me._Descr_rlc_J = Nothing
+			Me._Tempo_rlc_J = Nothing
+			Me._UsrCad_rlc_J = Nothing
+			Me._DataCad_rlc_J = Nothing
+			Me._AtInat_rlc_J = Nothing
 		End Sub		
 	
 

@@ -2179,6 +2179,25 @@ Public Class JoinClause
 
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _Empresa_RelAdmObr_J = Nothing
+        _Obra_RelAdmObr_J = Nothing
+        _Num_RelAdmObr_J = Nothing
+        _Descricao_RelAdmObr_J = Nothing
+        _DataInicio_RelAdmObr_J = Nothing
+        _DataTermino_RelAdmObr_J = Nothing
+        _UsrAlt_RelAdmObr_J = Nothing
+        _DataAlt_RelAdmObr_J = Nothing
+        _Anexos_RelAdmObr_J = Nothing
+        _EmpFaturar_RelAdmObr_J = Nothing
+        _Aprovado_RelAdmObr_J = Nothing
+        _TipoCaucaoTxAdm_RelAdmObr_J = Nothing
+        _DataAprov_RelAdmObr_J = Nothing
+        _UsrAprov_RelAdmObr_J = Nothing
+        _CaucaoTxAdm_RelAdmObr_J = Nothing
+        _ImpostosTxAdm_RelAdmObr_J = Nothing
+        _PorcTxAdm_RelAdmObr_J = Nothing
+        _TipoTxAdm_RelAdmObr_J = Nothing
+        _NotaExplicativa_RelAdmObr_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as Parameter,  _

@@ -1247,6 +1247,13 @@ Public MustInherit Class _RelatorioConfig
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumEtc_relc_J = Nothing
+			_NumCons_relc_J = Nothing
+			_NumEcg_relc_J = Nothing
+			_TipoCampo_relc_J = Nothing
+			_Campo_relc_J = Nothing
+			_IntExtCons_relc_J = Nothing
+			_IntExtEstrut_relc_J = Nothing
 		End Sub
 
 		Public Sub AddResultColumn(ByVal ColumnName As String)

@@ -1197,6 +1197,18 @@ Public MustInherit Class _RelatorioParametro
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumEtc_relp_J = Nothing
+            _NumCons_relp_J = Nothing
+            _NumEcg_relp_J = Nothing
+            _Parametro_relp_J = Nothing
+            _Tipo_relp_J = Nothing
+            _Descr_relp_J = Nothing
+            _ValorDef_relp_J = Nothing
+            _IntExtCons_relp_J = Nothing
+            _IntExtEstrut_relp_J = Nothing
+            _ConsParam_relp_J = Nothing
+            _Restrito_relp_J = Nothing
+            _MultiSelecao_relp_J = Nothing
         End Sub
 
 

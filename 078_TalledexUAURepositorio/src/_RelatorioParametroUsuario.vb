@@ -976,6 +976,14 @@ Public MustInherit Class _RelatorioParametroUsuario
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumEtcRelp_rpu_J = Nothing
+            Me._NumConsRelp_rpu_J = Nothing
+            Me._NumEcgRelp_rpu_J = Nothing
+            Me._ParametroRelp_rpu_J = Nothing
+            Me._IntExtConsRelp_rpu_J = Nothing
+            Me._IntExtEstrutRelp_rpu_J = Nothing
+            Me._Usr_rpu_J = Nothing
+            Me._ValorDef_rpu_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter,

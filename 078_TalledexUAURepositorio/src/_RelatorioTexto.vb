@@ -1133,11 +1133,19 @@ Inherits SqlClientEntity
         End Sub
     
         ''' <summary>
-        ''' This clears the conditions on the shared JoinParameter, but not the cached _J fields of
-        ''' this wrapper.
+        ''' This clears the conditions on the shared JoinParameter and sets the cached _J fields of
+        ''' this wrapper back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumEtc_reltxt_J = Nothing
+            _Num_reltxt_J = Nothing
+            _Designer_reltxt_J = Nothing
+            _NumCons_reltxt_J = Nothing
+            _NumEcg_reltxt_J = Nothing
+            _Descricao_reltxt_J = Nothing
+            _IntExtCons_reltxt_J = Nothing
+            _IntExtEstrut_reltxt_J = Nothing
         End Sub
     
         Public Function AddJoinCondition( FromJoinClause As JoinClause, ColumnParameter as UAUADODB.Parameter ,Optional Operand AS WhereParameter.Operand = WhereParameter.Operand.Equal) As joinCondition

@@ -600,6 +600,9 @@ Public MustInherit Class _RemessaTerceirizadaEmpObr
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_rte_J = Nothing
+			Me._Obra_rte_J = Nothing
+			Me._CodigoTerceirizada_rte_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -1716,6 +1716,19 @@ Partial Public MustInherit Class _RendimentosExternosREINF
 	
 		Protected Sub ClearJoinConditions()
 			Me._joinParameter.JoinConditions.Clear()
+			Me._NumRend_ree_J = Nothing
+			Me._Empresa_ree_J = Nothing
+			Me._PeriodoApur_ree_J = Nothing
+			Me._TpInscEstab_ree_J = Nothing
+			Me._NrInscEstab_ree_J = Nothing
+			Me._Beneficiario_ree_J = Nothing
+			Me._NatRend_ree_J = Nothing
+			Me._DataFG_ree_J = Nothing
+			Me._ValorRendBruto_ree_J = Nothing
+			Me._XMLEvento_ree_J = Nothing
+			Me._IdRegistro_ree_J = Nothing
+			Me._UsrCad_ree_J = Nothing
+			Me._DataCad_ree_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _

@@ -1858,11 +1858,30 @@ Public MustInherit Class _RequisicaoCompra
       _joinparameter.ClearResultColumnFromJoinedTable()
     End Sub
     ''' <summary>
-    ''' Only the dictionary of the joined parameter is cleared. The per-column fields cached in
-    ''' this JoinClause keep the condition objects they already hold.
+    ''' The dictionary of the joined parameter is cleared. The per-column fields cached in
+    ''' this JoinClause are also set back to Nothing.
     ''' </summary>
     Protected Sub ClearJoinConditions()
       _joinparameter.JoinConditions.Clear()
+      _Empresa_ReqComp_J = Nothing
+      _Obra_ReqComp_J = Nothing
+      _NumPed_ReqComp_J = Nothing
+      _Num_ReqComp_J = Nothing
+      _CodForn_ReqComp_J = Nothing
+      _Estagio_ReqComp_J = Nothing
+      _NumOC_ReqComp_J = Nothing
+      _NumAc_ReqComp_J = Nothing
+      _NumPedFrete_ReqComp_J = Nothing
+      _Confirmada_ReqComp_J = Nothing
+      _Tipo_ReqComp_J = Nothing
+      _NumReqG_ReqComp_J = Nothing
+      _Origem_ReqComp_J = Nothing
+      _ReqFatDireto_ReqComp_J = Nothing
+      _DiasPgtoAposEmissaoNF_ReqComp_J = Nothing
+      _ControlaEst_ReqComp_J = Nothing
+      _AcompEnt_ReqComp_J = Nothing
+      _DtPrevisaoEnt_ReqComp_J = Nothing
+      _DtVencimento_ReqComp_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1249,6 +1249,19 @@ Public MustInherit Class _RequisicaoEstoqueMob
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumReqEst_rest_J = Nothing
+            _EmpresaReqEst_rest_J = Nothing
+            _ObraReqEst_rest_J = Nothing
+            _MesReqEst_rest_J = Nothing
+            _EmergencialReqEst_rest_J = Nothing
+            _CodRespReqEst_rest_J = Nothing
+            _ObservacaoReqEst_rest_J = Nothing
+            _StatusReqEst_rest_J = Nothing
+            _UsrCadReqEst_rest_J = Nothing
+            _DataCadReqEst_rest_J = Nothing
+            _Anexos_rest_J = Nothing
+            _AprovadaReqEst_rest_J = Nothing
+            _CodPersonReqEst_rest_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equals) As JoinCondition 

@@ -1461,6 +1461,15 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_rpp_J = Nothing
+            _Obra_rpp_J = Nothing
+            _NumPedReq_rpp_J = Nothing
+            _CategMovFin_rpp_J = Nothing
+            _Banco_rpp_J = Nothing
+            _Conta_rpp_J = Nothing
+            _QtdeParc_rpp_J = Nothing
+            _DataInicParc_rpp_J = Nothing
+            _TipoVencParc_rpp_J = Nothing
         End Sub
 
         ''' <summary>

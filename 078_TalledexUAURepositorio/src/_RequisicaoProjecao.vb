@@ -1214,10 +1214,17 @@ Public MustInherit Class _RequisicaoProjecao
 
 		''' <summary>
 		''' Removes every condition of this join, including those reached through TearOff. Cached
-		''' fields in this wrapper still point to the removed conditions.
+		''' fields in this wrapper are set back to Nothing too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_ReqProj_J = Nothing
+			_Obra_ReqProj_J = Nothing
+			_NumPedReq_ReqProj_J = Nothing
+			_NumParc_ReqProj_J = Nothing
+			_DataPag_ReqProj_J = Nothing
+			_ValorParc_ReqProj_J = Nothing
+			_PorcParc_ReqProj_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -759,6 +759,15 @@ Public MustInherit Class _Requisicoes
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_req_J = Nothing
+            Me._NumRequisicao_req_J = Nothing
+            Me._Obs_req_J = Nothing
+            Me._UsrCad_req_J = Nothing
+            Me._DataCad_req_J = Nothing
+            Me._Tipo_req_J = Nothing
+            Me._Obra_req_J = Nothing
+            Me._NumReqEmp_Req_J = Nothing
+            Me._CodPesRetirou_Req_J = Nothing
         End Sub
 
         ''' <summary>

@@ -566,6 +566,9 @@ Public MustInherit Class _RequisicoesFaturamentoDireto
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_rfd_J = Nothing
+            Me._Empresa_rfd_J = Nothing
+            Me._Contrato_rfd_J = Nothing
         End Sub
         
         'caso seja passado JoinClause.alias usar como join column FromJoinClause._joinparameter.JoinedAlias

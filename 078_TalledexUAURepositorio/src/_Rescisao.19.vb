@@ -79,12 +79,116 @@ Partial Public MustInherit Class _Rescisao
             End Sub
 
             ''' <summary>
-            ''' Only the conditions held by the join parameter are removed. Fields such as
-            ''' _Num_Res_J keep their objects, so the column properties go on returning conditions
-            ''' created before the clear, which are no longer in JoinConditions.
+            ''' The conditions held by the join parameter are removed, and fields such as
+            ''' _Num_Res_J are set back to Nothing, so the column properties register new
+            ''' conditions on their next read.
             ''' </summary>
             Protected Sub ClearJoinConditions()
                 _joinparameter.JoinConditions.Clear()
+                _NumCapRH_Res_J = Nothing
+                _Num_Res_J = Nothing
+                _DataRescisao_Res_J = Nothing
+                _DataAviso_Res_J = Nothing
+                _QtdeFerias_Res_J = Nothing
+                _ValorTetoINSS_Res_J = Nothing
+                _IndenizacaoAviso_Res_J = Nothing
+                _Aviso_Res_J = Nothing
+                _AvisoIndenizado_Res_J = Nothing
+                _QtdeDiasAviso_Res_J = Nothing
+                _IndMesConvencao_Res_J = Nothing
+                _FimContratoExperiencia_Res_J = Nothing
+                _ValorAdiantamento_Res_J = Nothing
+                _ValorFGTSAnt_Res_J = Nothing
+                _ValorFGTSMulta_Res_J = Nothing
+                _QtdeHoraTrab_Res_J = Nothing
+                _ValorSalario_Res_J = Nothing
+                _ValorMedias_Res_J = Nothing
+                _Semana_Res_J = Nothing
+                _DataMedia_Res_J = Nothing
+                _CalculaDSR_Res_J = Nothing
+                _NumMesesMedia_Res_J = Nothing
+                _QtdeDiasDSR_Res_J = Nothing
+                _DescValeTrans_Res_J = Nothing
+                _ValorFixo_Res_J = Nothing
+                _PagaDecTerceiro_Res_J = Nothing
+                _CodSaqueFGTS_Res_J = Nothing
+                _QtdeDiasFerColetivas_Res_J = Nothing
+                _HorasExtras_Res_J = Nothing
+                _ValorMediasFerias_Res_J = Nothing
+                _MesAntFechado_Res_J = Nothing
+                _PagaMedia_Res_J = Nothing
+                _TodosMeses_Res_J = Nothing
+                _ValeTransSalBase_Res_J = Nothing
+                _QtdeDiasTrab_Res_J = Nothing
+                _ValorProvento_Res_J = Nothing
+                _ValorDesconto_Res_J = Nothing
+                _ValorLiquido_Res_J = Nothing
+                _ValorFGTS_Res_J = Nothing
+                _ValorTribINSS_Res_J = Nothing
+                _ValorTribFGTS_Res_J = Nothing
+                _ValorTribIRRF_Res_J = Nothing
+                _QtdeFaltas_Res_J = Nothing
+                _PorcAliqIRRF_Res_J = Nothing
+                _QtdeHoraExt_Res_J = Nothing
+                _QtdeMesDecTerc_Res_J = Nothing
+                _QtdeMesesFerias_Res_J = Nothing
+                _ValorBaseFerias_Res_J = Nothing
+                _ValorBaseDecTerc_Res_J = Nothing
+                _ValorFGTSDecTerc_Res_J = Nothing
+                _Complementar_Res_J = Nothing
+                _NumProc_Res_J = Nothing
+                _ValorIndenizacaoAviso_Res_J = Nothing
+                _TipoRes_Res_J = Nothing
+                _UsrCad_Res_J = Nothing
+                _DataCad_Res_J = Nothing
+                _PorcAliqInss_Res_J = Nothing
+                _ValorTribFGTSDecTerc_Res_J = Nothing
+                _PagarFGTSSefip_Res_J = Nothing
+                _ValorSalFamilia_Res_J = Nothing
+                _TipoResContrato_Res_J = Nothing
+                _UsrGerGrrf_Res_J = Nothing
+                _DataGerGrrf_Res_J = Nothing
+                _EmpresaProc_Res_J = Nothing
+                _ObraProc_Res_J = Nothing
+                _DataInicAviso_Res_J = Nothing
+                _ValorRemuneracao_Res_J = Nothing
+                _QtdeRemuneracao_Res_J = Nothing
+                _DataPgto_Res_J = Nothing
+                _TipoSaldoSalario_Res_J = Nothing
+                _TipoCalculoFalta_Res_J = Nothing
+                _ValorProvRemuneracao_Res_J = Nothing
+                _ValorDescRemuneracao_Res_J = Nothing
+                _ValorMediasDecTerc_Res_J = Nothing
+                _DescValeTransEntregue_Res_J = Nothing
+                _QtdeDiasUteisTrab_Res_J = Nothing
+                _CAP_Res_J = Nothing
+                _DataSefip_Res_J = Nothing
+                _ValorFGTSExtrato_Res_J = Nothing
+                _ValorMediasFeriasVenc_Res_J = Nothing
+                _UsrAprov_Res_J = Nothing
+                _DataAprov_Res_J = Nothing
+                _Aprovada_Res_J = Nothing
+                _Anexos_Res_J = Nothing
+                _QtdeDiasUteis_Res_J = Nothing
+                _DataPrevistaPgto_Res_J = Nothing
+                _ValorSalBase_Res_J = Nothing
+                _CodCargo_Res_J = Nothing
+                _NumFunc_Res_J = Nothing
+                _DataFimAviso_Res_J = Nothing
+                _QtdeAvisoPrevioTrab_Res_J = Nothing
+                _QtdeAvisoPrevioTrabDesc_Res_J = Nothing
+                _QtdeAvisoPrevioTrabInd_Res_J = Nothing
+                _QtdeAvisoPrevioInd_Res_J = Nothing
+                _CodDep_Res_J = Nothing
+                _NumReintegracao_Res_J = Nothing
+                _NumSeqAvPr_Res_J = Nothing
+                _DataProjetada_Res_J = Nothing
+                _BaseBrutaIRRF_Res_J = Nothing
+                _VlrDedIRRFPensao_Res_J = Nothing
+                _IndicaCalculoIRRF_Res_J = Nothing
+                _BaseBrutaIRRFDecterc_Res_J = Nothing
+                _VlrDedIRRFPensaoDecterc_Res_J = Nothing
+                _VlrDedIRRFDependente_Res_J = Nothing
             End Sub
             
             Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, _
@@ -115,8 +219,9 @@ Partial Public MustInherit Class _Rescisao
 
 			''' <summary>
 			''' Each column property caches the condition from TearOff on its first read. Later
-			''' reads return the same object, so TearOff is asked at most once per column for this
-			''' clause; the properties below follow the same rule.
+			''' reads return the same object, so TearOff is asked once per column for this clause
+			''' until ClearJoinConditions resets the field; the properties below follow the same
+			''' rule.
 			''' </summary>
 			Public ReadOnly Property NumCapRH_Res() As JoinCondition
                 Get

@@ -3261,6 +3261,35 @@ Public MustInherit Class _Reserva
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_rsv_J = Nothing
+			_NumProd_rsv_J = Nothing
+			_NumPer_rsv_J = Nothing
+			_Num_rsv_J = Nothing
+			_CodDvg_rsv_J = Nothing
+			_Vendedor_rsv_J = Nothing
+			_Login_rsv_J = Nothing
+			_Data_rsv_J = Nothing
+			_Periodo_rsv_J = Nothing
+			_Cliente_rsv_J = Nothing
+			_Fone_rsv_J = Nothing
+			_TempoIndet_rsv_J = Nothing
+			_Status_rsv_J = Nothing
+			_NumProposta_rsv_J = Nothing
+			_DataConfir_rsv_J = Nothing
+			_UsrConfir_rsv_J = Nothing
+			_UsrCancel_rsv_J = Nothing
+			_DataCancel_rsv_J = Nothing
+			_Anexos_rsv_J = Nothing
+			_NumConf_rsv_J = Nothing
+			_CodPesConfir_rsv_J = Nothing
+			_GeraTaxaReserva_rsv_J = Nothing
+			_ValReserva_rsv_J = Nothing
+			_ReservaPaga_rsv_J = Nothing
+			_Banco_rsv_J = Nothing
+			_Conta_rsv_J = Nothing
+			_NumEs_rsv_J = Nothing
+			_EntSai_rsv_J = Nothing
+			_DataCad_rsv_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1511,6 +1511,15 @@ Public Class JoinClause
     ''' </summary>
     Protected Sub ClearJoinConditions()
         Me._joinparameter.JoinConditions.Clear()
+        Me._Num_ResAmbTr_J = Nothing
+        Me._NumExpRFun_ResAmbTr_J = Nothing
+        Me._NumCapRH_ResAmbTr_J = Nothing
+        Me._CodResp_ResAmbTr_J = Nothing
+        Me._DataInicio_ResAmbTr_J = Nothing
+        Me._DataTermino_ResAmbTr_J = Nothing
+        Me._NisResp_ResAmbTr_J = Nothing
+        Me._DataAlt_ResAmbTr_J = Nothing
+        Me._UsrAlt_ResAmbTr_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

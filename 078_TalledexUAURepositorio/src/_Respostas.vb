@@ -653,6 +653,8 @@ Public MustInherit Class _Respostas
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Num_Resp_J = Nothing
+            _Descr_Resp_J = Nothing
 
         End Sub
 

@@ -1240,11 +1240,20 @@ Public MustInherit Class _RespostasQuest
         End Sub
 
         ''' <summary>
-        ''' Only the conditions stored in the join parameter are cleared. The _J fields of this
-        ''' wrapper keep whatever they last cached.
+        ''' The conditions stored in the join parameter are cleared. The _J fields of this
+        ''' wrapper are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumPergForm_Resp_J = Nothing
+            _NumForm_Resp_J = Nothing
+            _Observ_Resp_J = Nothing
+            _IdentQuest_Resp_J = Nothing
+            _NumValResp_Resp_J = Nothing
+            _UsrCad_Resp_J = Nothing
+            _DataCad_Resp_J = Nothing
+            _Num_Resp_J = Nothing
+            _Peso_Resp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -1521,6 +1521,16 @@ Public MustInherit Class _RevisaoGeral
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Codigo_RevGer_J = Nothing
+			Me._Descricao_RevGer_J = Nothing
+			Me._FreqUtilizacao_RevGer_J = Nothing
+			Me._AntUtilizacao_RevGer_J = Nothing
+			Me._FreqDia_RevGer_J = Nothing
+			Me._AntDia_RevGer_J = Nothing
+			Me._Instrucao_RevGer_J = Nothing
+			Me._Anexos_RevGer_J = Nothing
+			Me._DataAlt_RevGer_J = Nothing
+			Me._UsrAlt_RevGer_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

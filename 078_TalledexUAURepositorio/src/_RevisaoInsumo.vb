@@ -521,6 +521,8 @@ Public MustInherit Class _RevisaoInsumo
 
             Protected Sub ClearJoinConditions()
                 _joinparameter.JoinConditions.Clear()
+                _CodRevGer_RevIns_J = Nothing
+                _CodIns_RevIns_J = Nothing
             End Sub
 
             Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -2205,6 +2205,19 @@ Public MustInherit Class _RevisaoPatrimonio
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumPat_RevPat_J = Nothing
+            _CodRevGer_RevPat_J = Nothing
+            _FreqUtilizacao_RevPat_J = Nothing
+            _AntUtilizacao_RevPat_J = Nothing
+            _FreqDia_RevPat_J = Nothing
+            _AntDia_RevPat_J = Nothing
+            _Instrucao_RevPat_J = Nothing
+            _Status_RevPat_J = Nothing
+            _HodoInicial_RevPat_J = Nothing
+            _DataInicial_RevPat_J = Nothing
+            _Anexos_RevPat_J = Nothing
+            _DataAlt_RevPat_J = Nothing
+            _UsrAlt_RevPat_J = Nothing
         End Sub
 
         ''' <summary>

@@ -936,6 +936,20 @@ Public MustInherit Class _RevisaoProgramada
 		End Sub
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumPat_RevProg_J = Nothing
+			Me._CodRevPat_RevProg_J = Nothing
+			Me._Num_RevProg_J = Nothing
+			Me._Programacao_RevProg_J = Nothing
+			Me._Prioridade_RevProg_J = Nothing
+			Me._DataPrevista_RevProg_J = Nothing
+			Me._DataInicio_RevProg_J = Nothing
+			Me._DataTermino_RevProg_J = Nothing
+			Me._HodometroParada_RevProg_J = Nothing
+			Me._HodometroRetorno_RevProg_J = Nothing
+			Me._ValorPrevisto_RevProg_J = Nothing
+			Me._Status_RevProg_J = Nothing
+			Me._DataAlt_RevProg_J = Nothing
+			Me._UsrAlt_RevProg_J = Nothing
 		End Sub
 		''' <summary>
 		''' The result of this comparation must return a boolean value.

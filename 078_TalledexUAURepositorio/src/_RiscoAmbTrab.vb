@@ -1083,6 +1083,12 @@ Public MustInherit Class _RiscoAmbTrab
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodAmbTr_riscAmbTr_J = Nothing
+			Me._CodTes_riscAmbTr_J = Nothing
+			Me._TipoTabTes_riscAmbTr_J = Nothing
+			Me._UtilizEPC_riscAmbTr_J = Nothing
+			Me._DataAlt_riscAmbTr_J = Nothing
+			Me._UsrAlt_riscAmbTr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1459,6 +1459,19 @@ Public MustInherit Class _RiscoAmbTrabFunc
 		End Sub
 		Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_RiscAmb_J = Nothing
+            Me._NumCapRH_RiscAmb_J = Nothing
+            Me._NumExpRFun_RiscAmb_J = Nothing
+            Me._NumAmbTrF_RiscAmb_J = Nothing
+            Me._CodTes_RiscAmb_J = Nothing
+            Me._TipoTabela_RiscAmb_J = Nothing
+            Me._IntConc_RiscAmb_J = Nothing
+            Me._TecMedicao_RiscAmb_J = Nothing
+            Me._UtilizEPC_RiscAmb_J = Nothing
+            Me._UtilizEPI_RiscAmb_J = Nothing
+            Me._DataAlt_RiscAmb_J = Nothing
+            Me._UsrAlt_RiscAmb_J = Nothing
+            Me._DataAltExp_RiscAmb_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

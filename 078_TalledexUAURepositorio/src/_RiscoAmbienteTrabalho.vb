@@ -611,10 +611,18 @@ Public MustInherit Class _RiscoAmbienteTrabalho
 
         ''' <summary>
         ''' Clears every condition of this join, including those made through the properties
-        ''' below. The _J fields are not reset here.
+        ''' below. The _J fields are set back to Nothing here too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodAmbTr_rat_J = Nothing
+            Me._CodTes_rat_J = Nothing
+            Me._TipoTabTes_rat_J = Nothing
+            Me._UtilizEPC_rat_J = Nothing
+            Me._UsrAlt_rat_J = Nothing
+            Me._DataAlt_rat_J = Nothing
+            Me._CodObr_rat_J = Nothing
+            Me._EmpObr_rat_J = Nothing
         End Sub
 
         ''' <summary>

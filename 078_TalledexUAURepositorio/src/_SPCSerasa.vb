@@ -2258,6 +2258,24 @@ End Class
        ''' </summary>
        Protected Sub ClearJoinConditions()
            Me._joinparameter.JoinConditions.Clear()
+           Me._Num_spc_J = Nothing
+           Me._Empresa_spc_J = Nothing
+           Me._Obra_spc_J = Nothing
+           Me._NumVen_spc_J = Nothing
+           Me._TipoPar_spc_J = Nothing
+           Me._NumParc_spc_J = Nothing
+           Me._NumParcGer_spc_J = Nothing
+           Me._ValParc_spc_J = Nothing
+           Me._UsrCad_spc_J = Nothing
+           Me._CodPes_spc_J = Nothing
+           Me._DataCad_spc_J = Nothing
+           Me._Status_spc_J = Nothing
+           Me._UsrBaixa_spc_J = Nothing
+           Me._DataBaixa_spc_J = Nothing
+           Me._DataVenc_spc_J = Nothing
+           Me._EnviadoPara_spc_J = Nothing
+           Me._NovoIdContrato_spc_J = Nothing
+           Me._RastreioEnvio_spc_J = Nothing
        End Sub
 
        ''' <summary>

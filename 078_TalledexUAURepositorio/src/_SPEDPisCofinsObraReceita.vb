@@ -1010,6 +1010,10 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 		'''</summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_spor_J = Nothing
+			_Obra_spor_J = Nothing
+			_CampoParcela_spor_J = Nothing
+			_TipoReceita_spor_J = Nothing
 		End Sub
 
 		Private _joinparameter As JoinParameter

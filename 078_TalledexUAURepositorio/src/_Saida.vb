@@ -2530,6 +2530,27 @@ Public MustInherit Class _Saida
             ' Clears every condition of this join, including ones added through other wrappers of
             ' the same alias. Those wrappers share the same JoinParameter.
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_sai_J = Nothing
+            Me._NumSai_sai_J = Nothing
+            Me._Obra_sai_J = Nothing
+            Me._Ins_sai_J = Nothing
+            Me._NumProc_sai_J = Nothing
+            Me._NumRequisicao_Sai_J = Nothing
+            Me._NumOC_sai_J = Nothing
+            Me._NumCot_sai_J = Nothing
+            Me._ControlaEst_sai_J = Nothing
+            Me._Qtde_sai_J = Nothing
+            Me._ValPrecoUnit_sai_J = Nothing
+            Me._DataCad_sai_J = Nothing
+            Me._UsrCad_sai_J = Nothing
+            Me._DocFiscal_sai_J = Nothing
+            Me._Cap_Sai_J = Nothing
+            Me._HistLanc_Sai_J = Nothing
+            Me._CodLocArm_Sai_J = Nothing
+            Me._ProdUnid_Sai_J = Nothing
+            Me._NumPerUnid_Sai_J = Nothing
+            Me._CodUn_Sai_J = Nothing
+            Me._NumDev_sai_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1254,6 +1254,16 @@ Public MustInherit Class _SaidaRequisicaoEstoqueMob
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumReqEst_saitens_J = Nothing
+            _NumItemReq_saitens_J = Nothing
+            _NumSaiReqEst_saitens_J = Nothing
+            _EmpresaReqEst_saitens_J = Nothing
+            _ObraReqEst_saitens_J = Nothing
+            _StatusSaida_saitens_J = Nothing
+            _ObservacaoSaida_saitens_J = Nothing
+            _UsrCadReqEst_saitens_J = Nothing
+            _DataCadReqEst_saitens_J = Nothing
+            _QuantSaiReqEst_saitens_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

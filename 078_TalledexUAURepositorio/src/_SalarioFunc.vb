@@ -1364,6 +1364,15 @@ Public MustInherit Class _SalarioFunc
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodPes_SalF_J = Nothing
+			_Num_SalF_J = Nothing
+			_NumCapRH_SalF_J = Nothing
+			_Renda_SalF_J = Nothing
+			_Moeda_SalF_J = Nothing
+			_UsrCad_SalF_J = Nothing
+			_DataCad_SalF_J = Nothing
+			_UsrAlt_SalF_J = Nothing
+			_DataAlt_SalF_J = Nothing
 		End Sub
 
 		''' <summary>

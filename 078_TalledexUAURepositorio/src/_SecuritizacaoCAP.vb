@@ -2236,6 +2236,25 @@ Public MustInherit Class _SecuritizacaoCAP
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumSec_sca_J = Nothing
+			Me._CapPrincipal_sca_J = Nothing
+			Me._CapJuros_sca_J = Nothing
+			Me._CapCorrecao_sca_J = Nothing
+			Me._CapMulta_sca_J = Nothing
+			Me._CapJurosAtr_sca_J = Nothing
+			Me._CapCorrecaoAtr_sca_J = Nothing
+			Me._CapAcrescimo_sca_J = Nothing
+			Me._CapDesconto_sca_J = Nothing
+			Me._CapDescontoAntec_sca_J = Nothing
+			Me._CapTaxaBol_sca_J = Nothing
+			Me._CapDescontoCusta_sca_J = Nothing
+			Me._CapRepasse_sca_J = Nothing
+			Me._CapDescontoCondicional_sca_J = Nothing
+			Me._CapPrincipalFluxoPGTO_sca_J = Nothing
+			Me._CapJurosFluxoPGTO_sca_J = Nothing
+			Me._CapCorrecaoFluxoPGTO_sca_J = Nothing
+			Me._CapMultaFluxoPGTO_sca_J = Nothing
+			Me._CapJurosAtrFluxoPGTO_sca_J = Nothing
 	    End Sub			
 
 		''' <summary>

@@ -395,12 +395,52 @@ Partial Public MustInherit Class _SecuritizacaoContrato
         End Sub
 
         ''' <summary>
-        ''' Only the JoinConditions dictionary is emptied. The per-column fields below (_Num_sec_J
-        ''' and the others) keep the instances they already hold, so a later property read returns a
-        ''' cached condition that is no longer in the dictionary.
+        ''' The JoinConditions dictionary is emptied and the per-column fields below (_Num_sec_J
+        ''' and the others) are set back to Nothing, so a later property read registers a new
+        ''' condition.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_sec_J = Nothing
+            Me._Anexos_sec_J = Nothing
+            Me._Identificador_sec_J = Nothing
+            Me._Descricao_sec_J = Nothing
+            Me._Empresa_sec_J = Nothing
+            Me._DataEmissao_sec_J = Nothing
+            Me._QtdePapeis_sec_J = Nothing
+            Me._ValorPreco_sec_J = Nothing
+            Me._QtdeParcela_sec_J = Nothing
+            Me._TxJuros_sec_J = Nothing
+            Me._Retroacao_sec_J = Nothing
+            Me._DataPrimeiraParcela_sec_J = Nothing
+            Me._ValorTarifaAnalise_sec_J = Nothing
+            Me._TxAdicional_sec_J = Nothing
+            Me._TipoVenc_sec_J = Nothing
+            Me._Reajuste_sec_J = Nothing
+            Me._Securitizadora_sec_J = Nothing
+            Me._EmissorHipotecario_sec_J = Nothing
+            Me._Banco_sec_J = Nothing
+            Me._UsrCad_sec_J = Nothing
+            Me._DataCad_sec_J = Nothing
+            Me._Amortizacao_sec_J = Nothing
+            Me._DataInicioJuros_sec_J = Nothing
+            Me._Agencia_sec_J = Nothing
+            Me._Conta_sec_J = Nothing
+            Me._TipoJuros_sec_J = Nothing
+            Me._DataInicioCorrecao_sec_J = Nothing
+            Me._TxJurosAtraso_sec_J = Nothing
+            Me._TxMulta_sec_J = Nothing
+            Me._TipoFluxoPagamento_sec_J = Nothing
+            Me._ItemProc_sec_J = Nothing
+            Me._CapPgto_sec_J = Nothing
+            Me._CodigoCmf_sec_J = Nothing
+            Me._CapContrato_sec_J = Nothing
+            Me._HistLancFluxoPGTO_sec_J = Nothing
+            Me._HistLancContrato_sec_J = Nothing
+            Me._ObraProc_sec_J = Nothing
+            Me._CarenciaPrincipal_sec_J = Nothing
+            Me._CarenciaJuros_sec_J = Nothing
+            Me._CarenciaCorrecao_sec_J = Nothing
         End Sub
 
         ''' <summary>

@@ -8,7 +8,7 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 
         ''' <summary>
         ''' Returns the same JoinCondition on every read once TearOff has supplied one, so
-        ''' settings made on it persist for this JoinClause instance.
+        ''' settings made on it persist until ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property ItemProc_sec() As JoinCondition
             Get

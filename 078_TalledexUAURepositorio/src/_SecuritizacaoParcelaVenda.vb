@@ -1441,6 +1441,16 @@ End Class
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Num_parven_J = Nothing
+		Me._NumSec_parven_J = Nothing
+		Me._Empresa_parven_J = Nothing
+		Me._Obra_parven_J = Nothing
+		Me._NumVend_parven_J = Nothing
+		Me._TipoParc_parven_J = Nothing
+		Me._NumParc_parven_J = Nothing
+		Me._NumParcGer_parven_J = Nothing
+		Me._UsrCad_parver_J = Nothing
+		Me._DataCad_parven_J = Nothing
 	End Sub
 	
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

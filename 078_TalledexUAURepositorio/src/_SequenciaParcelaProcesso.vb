@@ -918,6 +918,11 @@ Public MustInherit Class _SequenciaParcelaProcesso
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_pps_J = Nothing
+			Me._Obra_pps_J = Nothing
+			Me._NumProc_pps_J = Nothing
+			Me._NumParc_pps_J = Nothing
+			Me._NumSeqParcela_pps_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

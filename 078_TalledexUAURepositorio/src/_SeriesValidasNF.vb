@@ -1049,6 +1049,14 @@ Partial Public MustInherit Class _SeriesValidasNF
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Serie_sv_J = Nothing
+            _Icms_sv_J = Nothing
+            _AtInat_sv_J = Nothing
+            _UsoPara_sv_J = Nothing
+            _NumMnf_sv_J = Nothing
+            _SubSerie_sv_J = Nothing
+            _DataCad_sv_J = Nothing
+            _UsrCad_sv_J = Nothing
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim ColumnName As String

@@ -813,6 +813,11 @@ Public MustInherit Class _ServItemManut
 			
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_CodPes_ServMnt_J = Nothing
+				_NumItem_ServMnt_J = Nothing
+				_NumMnt_ServMnt_J = Nothing
+				_NumPat_ServMnt_J = Nothing
+				_PorcentServ_ServMnt_J = Nothing
 			End Sub
 			
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

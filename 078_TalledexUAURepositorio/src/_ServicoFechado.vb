@@ -1694,6 +1694,18 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
     Protected Sub ClearJoinConditions()
       _joinparameter.JoinConditions.Clear()
+      _Num_sf_J = Nothing
+      _Empresa_sf_J = Nothing
+      _Obra_sf_J = Nothing
+      _MesVo_sf_J = Nothing
+      _MesPl_sf_J = Nothing
+      _Item_sf_J = Nothing
+      _Comp_sf_J = Nothing
+      _Prod_sf_J = Nothing
+      _Contrato_sf_J = Nothing
+      _Sequencia_sf_J = Nothing
+      _Tipo_sf_J = Nothing
+      _Qtde_sf_J = Nothing
     End Sub
 
     ''' <summary>

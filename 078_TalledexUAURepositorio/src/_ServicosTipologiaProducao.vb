@@ -994,6 +994,14 @@ Public MustInherit Class _ServicosTipologiaProducao
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_stp_J = Nothing
+            Me._Obra_stp_J = Nothing
+            Me._Empresa_stp_J = Nothing
+            Me._CodTipProd_stp_J = Nothing
+            Me._Item_stp_J = Nothing
+            Me._Serv_stp_J = Nothing
+            Me._Prod_stp_J = Nothing
+            Me._Contrato_stp_J = Nothing
         End Sub
         ''' <summary>
         ''' The key is the bare column name when FromJoinClause is Nothing. Otherwise it is

@@ -364,11 +364,56 @@ Partial Public MustInherit Class _SetViabilidade
 
         ''' <summary>
         ''' This empties the condition dictionary on the JoinParameter. The cached fields in
-        ''' this clause are not reset, so the column properties keep returning the condition
-        ''' objects they returned before.
+        ''' this clause are set back to Nothing, so the column properties register new
+        ''' condition objects on their next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Set_J = Nothing
+            _NumContEmpree_Set_J = Nothing
+            _CodEmpree_Set_J = Nothing
+            _Emp_Set_J = Nothing
+            _Status_Set_J = Nothing
+            _DataCad_Set_J = Nothing
+            _UsrCad_Set_J = Nothing
+            _DataAprov_Set_J = Nothing
+            _UsrAprov_Set_J = Nothing
+            _DtInicio_Set_J = Nothing
+            _DtFim_Set_J = Nothing
+            _Anexos_Set_J = Nothing
+            _PorcPerm_set_J = Nothing
+            _VGV_Set_J = Nothing
+            _VGVLiq_Set_J = Nothing
+            _Tir_Set_J = Nothing
+            _MTir_Set_J = Nothing
+            _TxAtratividade_Set_J = Nothing
+            _TxReinvestimento_Set_J = Nothing
+            _MargemLiq_Set_J = Nothing
+            _ExpMax_Set_J = Nothing
+            _VPL_Set_J = Nothing
+            _PayBack_Set_J = Nothing
+            _PayBackMes_Set_J = Nothing
+            _ValMargemLiq_Set_J = Nothing
+            _TirAno_Set_J = Nothing
+            _MTirAno_Set_J = Nothing
+            _MargemLiqCustoTotal_Set_J = Nothing
+            _MargemLiqVGVLiq_Set_J = Nothing
+            _TxFinanciamento_Set_J = Nothing
+            _TxInadimplencia_Set_J = Nothing
+            _NumMesRecup_Set_J = Nothing
+            _CategRecInad_Set_J = Nothing
+            _CategDespInad_Set_J = Nothing
+            _ModVendaInad_Set_J = Nothing
+            _CategPermuta_Set_J = Nothing
+            _BasCalcPermuta_Set_J = Nothing
+            _LimitePermuta_Set_J = Nothing
+            _MesInicioPermuta_Set_J = Nothing
+            _InicioPermPayBack_Set_J = Nothing
+            _NumParcPermuta_Set_J = Nothing
+            _BCalcPermInicioPagto_Set_J = Nothing
+            _TaxaAdmPerFisica_Set_J = Nothing
+            _CategPerFisica_Set_J = Nothing
+            _CategAdmPerFisica_Set_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1491,6 +1491,20 @@ Public MustInherit Class _SiPend
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_si_J = Nothing
+			_Obra_si_J = Nothing
+			_Ins_si_J = Nothing
+			_Comp_si_J = Nothing
+			_Item_si_J = Nothing
+			_Qdade_si_J = Nothing
+			_Preco_si_J = Nothing
+			_PlMes_si_J = Nothing
+			_Contrato_si_J = Nothing
+			_Prod_si_J = Nothing
+			_Porc_si_J = Nothing
+			_PorcDesembolso_si_J = Nothing
+			_CoefPL_si_J = Nothing
+			_PrecoPL_si_J = Nothing
 		End Sub
 	
 		''' <summary>

@@ -2046,10 +2046,27 @@ Public MustInherit Class _SiSaida
 
         ''' <summary>
         ''' This clears every condition of the join, including those reached through the cached
-        ''' properties. Those cached properties still return their old objects afterwards.
+        ''' properties. Those cached properties register new conditions on their next read.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_sisai_J = Nothing
+            _Empresa_sisai_J = Nothing
+            _Obra_sisai_J = Nothing
+            _NumSai_sisai_J = Nothing
+            _NumProc_sisai_J = Nothing
+            _InsumoProc_sisai_J = Nothing
+            _Item_sisai_J = Nothing
+            _Prod_sisai_J = Nothing
+            _Contrato_sisai_J = Nothing
+            _Comp_sisai_J = Nothing
+            _InsumoPL_sisai_J = Nothing
+            _PLMes_sisai_J = Nothing
+            _QtdeSaida_sisai_J = Nothing
+            _Qtde_sisai_J = Nothing
+            _Preco_sisai_J = Nothing
+            _Total_sisai_J = Nothing
+            _ValDiferenca_sisai_J = Nothing
         End Sub
     
         ''' <summary>

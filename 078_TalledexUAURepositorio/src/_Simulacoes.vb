@@ -1939,6 +1939,21 @@ Public MustInherit Class _Simulacoes
 	
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_sml_J = Nothing
+			_Numero_Sml_J = Nothing
+			_NumCot_sml_J = Nothing
+			_NumCond_Sml_J = Nothing
+			_ValorTot_Sml_J = Nothing
+			_Data_Sml_J = Nothing
+			_Usr_Sml_J = Nothing
+			_IpiTotal_Sml_J = Nothing
+			_Desconto_Sml_J = Nothing
+			_Aprovada_Sml_J = Nothing
+			_Frete_Sml_J = Nothing
+			_Anexos_sml_J = Nothing
+			_NumCotG_sml_J = Nothing
+			_Origem_sml_J = Nothing
+			_NumSmlG_sml_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition( _

@@ -1833,6 +1833,20 @@ Public MustInherit Class _SimulacoesConf
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_Smlc_J = Nothing
+			Me._ObraCot_Smlc_J = Nothing
+			Me._Numero_Smlc_J = Nothing
+			Me._Numcot_Smlc_J = Nothing
+			Me._ValorTot_Smlc_J = Nothing
+			Me._Data_Smlc_J = Nothing
+			Me._Usr_Smlc_J = Nothing
+			Me._IpiTotal_Smlc_J = Nothing
+			Me._Aprovada_Smlc_J = Nothing
+			Me._Frete_Smlc_J = Nothing
+			Me._DataConf_Smlc_J = Nothing
+			Me._UsrConf_Smlc_J = Nothing
+			Me._Anexos_smlc_J = Nothing
+			Me._FechamentoAprovado_Smlc_J = Nothing
 		End Sub
 
 		''' <summary>

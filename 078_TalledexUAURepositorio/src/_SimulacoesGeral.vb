@@ -799,6 +799,10 @@ Public MustInherit Class _SimulacoesGeral
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_NumCotG_SmlG_J = Nothing
+			_UsrCad_SmlG_J = Nothing
+			_DataCad_SmlG_J = Nothing
+			_Num_SmlG_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand  As WhereParameter.Operand = WhereParameter.Operand.Equal) AS JoinCondition

@@ -1178,6 +1178,14 @@ Partial Public MustInherit Class _SindContribuicao
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _CodPes_SindCont_J = Nothing
+            _Tipo_SindCont_J = Nothing
+            _CodProvDesc_SindCont_J = Nothing
+            _UrsCad_SindCont_J = Nothing
+            _DataCad_SindCont_J = Nothing
+            _UrsAlt_SindCont_J = Nothing
+            _DataAlt_SindCont_J = Nothing
+            _TipoDecTerc_SindCont_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

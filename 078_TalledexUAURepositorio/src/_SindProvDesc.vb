@@ -347,6 +347,10 @@ Partial Public MustInherit Class _SindProvDesc
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodPes_SindAd_J = Nothing
+			Me._CodProvDesc_SindAd_J = Nothing
+			Me._CodPrDesAcum_SindAd_J = Nothing
+			Me._PorcTempo_SindAd_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -48,11 +48,51 @@ Partial Public MustInherit Class _Sindicato
         End Sub
 
         Protected Sub ClearJoinConditions()
-            ' Only the condition collection is emptied. Result columns stay. The cached fields
-            ' behind the JoinClause properties are not reset either. After a clear, those
-            ' properties keep returning their earlier objects, which are no longer in
-            ' JoinConditions, while TearOff creates fresh ones.
+            ' The condition collection is emptied and the cached fields behind the JoinClause
+            ' properties are set back to Nothing. Result columns stay. After a clear, those
+            ' properties go through TearOff again, which creates fresh ones.
             _joinparameter.JoinConditions.Clear()
+            _CodPes_Sind_J = Nothing
+            _CodigoSind_Sind_J = Nothing
+            _NumMeses_Sin_J = Nothing
+            _NumMesesMaior_Sind_J = Nothing
+            _PorcValeTrans_Sind_J = Nothing
+            _MaiorRemun_Sind_J = Nothing
+            _UsrCad_Sind_J = Nothing
+            _DataCad_Sind_J = Nothing
+            _Anexos_Sind_J = Nothing
+            _PorcAssist_Sind_J = Nothing
+            _TodosMesesFer_Sind_J = Nothing
+            _CalcSobreAqFer_Sind_J = Nothing
+            _AbonoAssid_Sind_J = Nothing
+            _MaiorRemHoraExt_Sind_J = Nothing
+            _PorcFatorDSR_Sind_J = Nothing
+            _DataDissidio_Sind_J = Nothing
+            _Tarefa_Sind_J = Nothing
+            _AssidHoraExt_Sind_J = Nothing
+            _PericulHoraExt_Sind_J = Nothing
+            _InsalubHoraExt_Sind_J = Nothing
+            _PorcReducaoValeTrans_Sind_J = Nothing
+            _TempoCompletado_Sind_J = Nothing
+            _QtdeAnoAvisoPrevio_Sind_J = Nothing
+            _QtdeHorasDia_Sind_J = Nothing
+            _QtdeHorasMensal_Sind_J = Nothing
+            _UsrAlt_Sind_J = Nothing
+            _DataAlt_Sind_J = Nothing
+            _AvisoPrevioNovo_Sind_J = Nothing
+            _AvisoPrevioDia_Sind_J = Nothing
+            _AvisoPrevioIndeniz_Sind_J = Nothing
+            _AvisoPrevioCompoeInd_Sind_J = Nothing
+            _FeriasConvencao_Sind_J = Nothing
+            _FolhaLicenca_Sind_J = Nothing
+            _ParametroQtde_Sind_J = Nothing
+            _TrctPortaria_Sind_J = Nothing
+            _MediaHoraExtraQtde_Sind_J = Nothing
+            _MediasAvisoPrevioSeparado_Sind_J = Nothing
+            _QtdeMesesAvisoPrevio_Sind_J = Nothing
+            _TarefaBaseHoraExtra_Sind_J = Nothing
+            _AvisoIndenizIntegralAcordo_Sind_J = Nothing
+            _RemuneracaoUmTercoFer_Sind_J = Nothing
         End Sub
 
         ''' <summary>
@@ -99,8 +139,8 @@ Partial Public MustInherit Class _Sindicato
         Public ReadOnly Property CodPes_Sind() As Talledex.UAU.DAL.JoinCondition
             Get
                 ' The cache in this field sits on top of the key lookup in TearOff. Once set, it
-                ' is never re-read from JoinConditions. Removing an entry from that collection
-                ' does not affect what this property returns.
+                ' is re-read from JoinConditions only after ClearJoinConditions. Removing an
+                ' entry from that collection any other way does not change what it returns.
                 If _CodPes_Sind_J Is Nothing Then
                     _CodPes_Sind_J = TearOff.CodPes_Sind
                 End If

@@ -561,6 +561,8 @@ Public MustInherit Class _SituacaoMilitar
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_SitM_J = Nothing
+            Me._Descricao_SitM_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause,

@@ -1004,6 +1004,14 @@ Public MustInherit Class _SituacaoTributaria
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_st_J = Nothing
+			Me._Codigo_st_J = Nothing
+			Me._Descricao_st_J = Nothing
+			Me._Tipo_st_J = Nothing
+			Me._AtInat_st_J = Nothing
+			Me._UsrCad_st_J = Nothing
+			Me._DataCad_st_J = Nothing
+			Me._ExigeTributacao_st_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

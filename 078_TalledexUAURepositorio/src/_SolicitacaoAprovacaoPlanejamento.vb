@@ -1742,11 +1742,30 @@ Public MustInherit Class _SolicitacaoAprovacaoPlanejamento
 		End Sub
 
 		''' <summary>
-		''' This clears the conditions of the shared JoinParameter, not of this wrapper. Cached _J
-		''' fields on this instance may still point to conditions that are no longer in the list.
+		''' This clears the conditions of the shared JoinParameter. Cached _J fields on this
+		''' instance are set back to Nothing as well.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_sap_J = Nothing
+			Me._Empresa_sap_J = Nothing
+			Me._Obra_sap_J = Nothing
+			Me._Origem_sap_J = Nothing
+			Me._StatusAprovacao_sap_J = Nothing
+			Me._ValorImpactoCustoObra_sap_J = Nothing
+			Me._Observacao_sap_J = Nothing
+			Me._UsrCad_sap_J = Nothing
+			Me._DataCad_sap_J = Nothing
+			Me._UsrAprov_sap_J = Nothing
+			Me._DataAprovacao_sap_J = Nothing
+			Me._NumCot_sap_J = Nothing
+			Me._NumSimu_sap_J = Nothing
+			Me._CodForn_sap_J = Nothing
+			Me._Anexo_sap_J = Nothing
+			Me._Justificativa_sap_J = Nothing
+			Me._NumContrato_sap_J = Nothing
+			Me._NumProc_sap_J = Nothing
+			Me._NumParc_sap_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

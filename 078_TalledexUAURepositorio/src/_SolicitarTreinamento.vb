@@ -2605,6 +2605,31 @@ End Class
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Emp_SolTre_J = Nothing
+            Me._Num_SolTre_J = Nothing
+            Me._Solicitante_SolTre_J = Nothing
+            Me._NumTipTre_SolTre_J = Nothing
+            Me._Local_SolTre_J = Nothing
+            Me._DtInicio_SolTre_J = Nothing
+            Me._DtFim_SolTre_J = Nothing
+            Me._CargaHor_SolTre_J = Nothing
+            Me._Assunto_SolTre_J = Nothing
+            Me._Justificativa_SolTre_J = Nothing
+            Me._UsrCad_SolTre_J = Nothing
+            Me._DtCad_SolTre_J = Nothing
+            Me._UsrAlt_SolTre_J = Nothing
+            Me._DtAlt_SolTre_J = Nothing
+            Me._Eficacia_SolTre_J = Nothing
+            Me._Status_SolTre_J = Nothing
+            Me._Aprovacao_SolTre_J = Nothing
+            Me._RespAprovar_SolTre_J = Nothing
+            Me._DtAprovar_SolTre_J = Nothing
+            Me._ProcedeAprovar_SolTre_J = Nothing
+            Me._ObsAprovar_SolTre_J = Nothing
+            Me._UsrRespAprovar_SolTre_J = Nothing
+            Me._CodSol_SolTre_J = Nothing
+            Me._Anexos_SolTre_J = Nothing
+            Me._Obra_SolTre_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

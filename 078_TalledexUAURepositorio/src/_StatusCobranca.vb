@@ -758,6 +758,12 @@ Public MustInherit Class _StatusCobranca
 		End Sub
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_stc_J = Nothing
+			_Desc_stc_J = Nothing
+			_Anexos_stc_J = Nothing
+			_Status_stc_J = Nothing
+			_DataCad_stc_J = Nothing
+			_UsrCad_stc_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as  WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			

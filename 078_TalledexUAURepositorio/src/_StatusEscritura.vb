@@ -1377,6 +1377,13 @@ Public MustInherit Class _StatusEscritura
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()          
+            _Codigo_ste_J = Nothing
+            _Desc_ste_J = Nothing
+            _Anexos_ste_J = Nothing
+            _Status_ste_J = Nothing
+            _DataCad_ste_J = Nothing
+            _UsrCad_ste_J = Nothing
+            _AdicionarStatusNaVenda_ste_J = Nothing
         End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

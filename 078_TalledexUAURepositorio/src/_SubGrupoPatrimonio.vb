@@ -992,6 +992,11 @@ Public MustInherit Class _SubGrupoPatrimonio
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_SubGrPat_J = Nothing
+            Me._Descricao_SubGrPat_J = Nothing
+            Me._DataAlt_SubGrPat_J = Nothing
+            Me._CodGrPat_SubGrPat_J = Nothing
+            Me._UsrAlt_SubGrPat_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1744,6 +1744,18 @@ Private arm As TabAjusteApuracaoICMSColumnNames
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_taai_J = Nothing
+            Me._Descricao_taai_J = Nothing
+            Me._TipoAjuste_taai_J = Nothing
+            Me._DispositivoLegal_taai_J = Nothing
+            Me._DataInicio_taai_J = Nothing
+            Me._DataFim_taai_J = Nothing
+            Me._UsrCad_taai_J = Nothing
+            Me._DataCad_taai_J = Nothing
+            Me._AtInat_taai_J = Nothing
+            Me._Finalidade_taai_J = Nothing
+            Me._AliquotaICMSFixa_taai_J = Nothing
+            Me._PorcICMS_taai_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _TabAjusteApuracaoICMS.JoinClause, _

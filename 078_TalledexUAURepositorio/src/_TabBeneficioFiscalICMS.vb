@@ -1013,6 +1013,12 @@ Public MustInherit Class _TabBeneficioFiscalICMS
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_tbfi_J = Nothing
+            Me._Descricao_tbfi_J = Nothing
+            Me._DispositivoLegal_tbfi_J = Nothing
+            Me._UsrCad_tbfi_J = Nothing
+            Me._DataCad_tbfi_J = Nothing
+            Me._AtInat_tbfi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As _TabBeneficioFiscalICMS.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

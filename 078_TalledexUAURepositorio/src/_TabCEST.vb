@@ -1055,6 +1055,11 @@ Public MustInherit Class _TabCEST
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_cest_J = Nothing
+			_Descricao_cest_J = Nothing
+			_UsrCad_cest_J = Nothing
+			_DataCad_cest_J = Nothing
+			_AtInat_cest_J = Nothing
 		End Sub
 
 		''' <summary>

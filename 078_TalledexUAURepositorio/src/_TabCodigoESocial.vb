@@ -1286,6 +1286,14 @@ Public MustInherit Class _TabCodigoESocial
     
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_tces_J = Nothing
+            Me._Tipo_tces_J = Nothing
+            Me._CodESocial_tces_J = Nothing
+            Me._Descricao_tces_J = Nothing
+            Me._DataAlt_tces_J = Nothing
+            Me._UsrAlt_tces_J = Nothing
+            Me._Observacao_tces_J = Nothing
+            Me._AtInat_tces_J = Nothing
         End Sub
 
        Public Function AddJoinCondition(FromJoinClause As JoinClause,ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

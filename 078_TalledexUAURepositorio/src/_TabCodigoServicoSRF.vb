@@ -879,6 +879,11 @@ Public MustInherit Class _TabCodigoServicoSRF
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._Codigo_csrf_J = Nothing
+			Me._Descr_csrf_J = Nothing
+			Me._AtInat_csrf_J = Nothing
+			Me._DataCad_csrf_J = Nothing
+			Me._UsrCad_csrf_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition( _

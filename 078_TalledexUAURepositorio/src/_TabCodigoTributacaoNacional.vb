@@ -856,6 +856,11 @@ Public MustInherit Class _TabCodigoTributacaoNacional
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _Codigo_tctn_J = Nothing
+            _Descr_tctn_J = Nothing
+            _AtInat_tctn_J = Nothing
+            _DataCad_tctn_J = Nothing
+            _UsrCad_tctn_J = Nothing
 
         End Sub
 

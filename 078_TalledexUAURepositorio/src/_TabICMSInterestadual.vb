@@ -914,6 +914,12 @@ Public MustInherit Class _TabICMSInterestadual
 
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._CodNacao_ticms_J = Nothing
+				Me._UFOrigem_ticms_J = Nothing
+				Me._UFDestino_ticms_J = Nothing
+				Me._AliquotaICMS_ticms_J = Nothing
+				Me._DataCad_ticms_J = Nothing
+				Me._UsrCad_ticms_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -724,6 +724,8 @@ Public MustInherit Class _TabIRRFDependente
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _DataInicioVig_IRDep_J = Nothing
+            _ValorDesc_IRDep_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As _TabIRRFDependente.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1514,6 +1514,14 @@ End Function
 
        Protected Sub ClearJoinConditions()
            _joinparameter.JoinConditions.Clear()
+           _DataInicioVig_IRRed_J = Nothing
+           _ValorInferior_IRRed_J = Nothing
+           _ValorLimite_IRRed_J = Nothing
+           _ValorReducao_IRRed_J = Nothing
+           _FatorReducao_IRRed_J = Nothing
+           _UsrAlt_IRRed_J = Nothing
+           _DataAlt_IRRed_J = Nothing
+           _Num_IRRed_J = Nothing
        End Sub
 
        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1125,6 +1125,11 @@ Public MustInherit Class _TabIndicadorOperacao
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_tiop_J = Nothing
+            _Descr_tiop_J = Nothing
+            _AtInat_tiop_J = Nothing
+            _DataCad_tiop_J = Nothing
+            _UsrCad_tiop_J = Nothing
         End Sub
 
         Private _joinparameter As JoinParameter

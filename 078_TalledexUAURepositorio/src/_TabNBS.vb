@@ -1036,6 +1036,11 @@ Public MustInherit Class _TabNBS
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_nbs_J = Nothing
+            Me._Descr_nbs_J = Nothing
+            Me._AtInat_nbs_J = Nothing
+            Me._DataCad_nbs_J = Nothing
+            Me._UsrCad_nbs_J = Nothing
         End Sub
 
         Overloads Public Function AddJoinCondition(FromJoinClause As JoinClause,ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

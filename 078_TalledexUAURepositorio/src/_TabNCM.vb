@@ -659,6 +659,11 @@ Partial Public MustInherit Class _TabNCM
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_ncm_J = Nothing
+            _Descr_ncm_J = Nothing
+            _AtInat_ncm_J = Nothing
+            _DataCad_ncm_J = Nothing
+            _UsrCad_ncm_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -912,6 +912,12 @@ Partial Public MustInherit Class _TabNCMBeneficio
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_ncmb_J = Nothing
+			_NCM_ncmb_J = Nothing
+			_CodNacao_ncmb_J = Nothing
+			_UF_ncmb_J = Nothing
+			_DataInicio_ncmb_J = Nothing
+			_DataFim_ncmb_J = Nothing
 		End Sub
 
 		''' <summary>

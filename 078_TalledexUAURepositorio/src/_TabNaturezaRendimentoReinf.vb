@@ -347,6 +347,11 @@ Public MustInherit Class _TabNaturezaRendimentoReinf
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Codigo_tnrr_J = Nothing
+			_Descr_tnrr_J = Nothing
+			_AtInat_tnrr_J = Nothing
+			_DataCad_tnrr_J = Nothing
+			_UsrCad_tnrr_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -765,6 +765,10 @@ Private _joins As JoinsProxy = Nothing
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _CodigoTnrr_tnrci_J = Nothing
+            _NumCimp_tnrci_J = Nothing
+            _DataCad_tnrci_J = Nothing
+            _UsrCad_tnrci_J = Nothing
 
         End Sub
 

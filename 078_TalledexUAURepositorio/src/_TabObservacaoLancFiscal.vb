@@ -830,10 +830,15 @@ Public MustInherit Class _TabObservacaoLancFiscal
 
         ''' <summary>
         ''' Clearing empties the shared dictionary. The JoinCondition objects cached in this
-        ''' clause's _J fields are kept.
+        ''' clause's _J fields are set back to Nothing too.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_tolf_J = Nothing
+            _Descr_tolf_J = Nothing
+            _AtInat_tolf_J = Nothing
+            _DataCad_tolf_J = Nothing
+            _UsrCad_tolf_J = Nothing
         End Sub
 
         ''' <summary>

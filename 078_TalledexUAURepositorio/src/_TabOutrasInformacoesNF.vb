@@ -1122,6 +1122,12 @@ Public MustInherit Class _TabOutrasInformacoesNF
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_toinf_J = Nothing
+            Me._Descr_toinf_J = Nothing
+            Me._Mensagem_toinf_J = Nothing
+            Me._AtInat_toinf_J = Nothing
+            Me._DataCad_toinf_J = Nothing
+            Me._UsrCad_toinf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition

@@ -549,6 +549,8 @@ Public MustInherit Class _TabRet
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_ret_J = Nothing
+			_Descr_ret_J = Nothing
 		End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.Parameter, _
         Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -645,6 +645,11 @@ Public MustInherit Class _TabTipoServicoReinf
         
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear
+            Me._Codigo_ttsr_J = Nothing
+            Me._Descr_ttsr_J = Nothing
+            Me._UsrCad_ttsr_J = Nothing
+            Me._DataCad_ttsr_J = Nothing
+            Me._AtInat_ttsr_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

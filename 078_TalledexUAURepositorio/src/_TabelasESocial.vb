@@ -1513,6 +1513,16 @@ Public MustInherit Class _TabelasESocial
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_tes_J = Nothing
+            _TipoTabela_tes_J = Nothing
+            _Descricao_tes_J = Nothing
+            _AtInat_tes_J = Nothing
+            _DataAlt_tes_J = Nothing
+            _UsrAlt_tes_J = Nothing
+            _CodAgenteQuimico_tes_J = Nothing
+            _TipoAgenteQuimico_tes_J = Nothing
+            _MaterialBiologico_tes_J = Nothing
+            _Observacao_tes_J = Nothing
         End Sub
     
         ''' <summary>

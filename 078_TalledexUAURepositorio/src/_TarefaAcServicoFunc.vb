@@ -1331,6 +1331,15 @@ Public MustInherit Class _TarefaAcServicoFunc
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_tac_J = Nothing
+            Me._Obra_tac_J = Nothing
+            Me._Item_tac_J = Nothing
+            Me._Mes_tac_J = Nothing
+            Me._Serv_tac_J = Nothing
+            Me._Prod_tac_J = Nothing
+            Me._Contrato_tac_J = Nothing
+            Me._NumAcs_tac_J = Nothing
+            Me._NumTarFunc_tac_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As _

@@ -1881,6 +1881,21 @@ Public MustInherit Class _TarefaServico
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_TarSer_J = Nothing
+			Me._Obra_TarSer_J = Nothing
+			Me._Num_TarSer_J = Nothing
+			Me._Serv_TarSer_J = Nothing
+			Me._Item_TarSer_J = Nothing
+			Me._Produto_TarSer_J = Nothing
+			Me._Contrato_TarSer_J = Nothing
+			Me._Qtde_TarSer_J = Nothing
+			Me._ValPreco_TarSer_J = Nothing
+			Me._ValTotal_TarSer_J = Nothing
+			Me._Usrcad_TarSer_J = Nothing
+			Me._UsrAlt_TarSer_J = Nothing
+			Me._DataAlt_TarSer_J = Nothing
+			Me._Anexos_TarSer_J = Nothing
+			Me._CodPesSind_TarSer_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1645,6 +1645,21 @@ Public MustInherit Class _TarifaAuditoriaCategoriaCap
 			''' </summary>
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._HistlancExtrato_tac_J = Nothing
+				Me._CodigoCateg_tac_J = Nothing
+				Me._CAP_tac_J = Nothing
+				Me._DataCad_tac_J = Nothing
+				Me._UsCad_tac_J = Nothing
+				Me._NumCatLancExt_tac_J = Nothing
+				Me._GeraControleFin_tac_J = Nothing
+				Me._TipoControleFinanceiro_tac_J = Nothing
+				Me._CategMovFin_tac_J = Nothing
+				Me._HistLanc_tac_J = Nothing
+				Me._Num_tac_J = Nothing
+				Me._Banco_tac_J = Nothing
+				Me._UtilizaMesLancNoMesPL_tac_J = Nothing
+				Me._ConsideraParteDescricao_tac_J = Nothing
+				Me._RecebAssociativo_tac_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _

@@ -1223,6 +1223,17 @@ Public MustInherit Class _TaxaAdquirentes
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_tad_J = Nothing
+            _CAPTarifa_tad_J = Nothing
+            _CodCategFinan_tad_J = Nothing
+            _CodBandeira_tad_J = Nothing
+            _NumModalidade_tad_J = Nothing
+            _NumAdq_tad_J = Nothing
+            _NumParcelas_tad_J = Nothing
+            _Taxa_tad_J = Nothing
+            _UsrCad_tad_J = Nothing
+            _DataCad_tad_J = Nothing
+            _TipoMovimentacao_tad_J = Nothing
         End Sub
 
         Public Sub AddResultColumn(ByVal ColumnName As String)

@@ -1263,6 +1263,14 @@ Public MustInherit Class _TerminaisPgto
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_ter_J = Nothing
+			_NumEst_ter_J = Nothing
+			_CodTerminal_ter_J = Nothing
+			_Descr_ter_J = Nothing
+			_AtInat_ter_J = Nothing
+			_DataCad_ter_J = Nothing
+			_UsrCad_ter_J = Nothing
+			_EmpLocacaoFisica_ter_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -755,9 +755,48 @@ Partial Public MustInherit Class _Terreno
 		''' Removes all the Join Conditions that were added
 		''' </summary>
 		Protected Sub ClearJoinConditions()
-			' Only the dictionary is emptied. The per-column _..._J fields and _tearOff are left
-			' as they are.
+			' The dictionary is emptied and the per-column _..._J fields are reset to Nothing.
+			' _tearOff is left as it is.
 			Me._joinparameter.JoinConditions.Clear()		
+			Me._Codigo_Terr_J = Nothing
+			Me._Descricao_Terr_J = Nothing
+			Me._NumBrr_Terr_J = Nothing
+			Me._NumLogr_Terr_J = Nothing
+			Me._NumEnd_Terr_J = Nothing
+			Me._ReferEnd_Terr_J = Nothing
+			Me._Zona_Terr_J = Nothing
+			Me._CoefZona_Terr_J = Nothing
+			Me._Area_Terr_J = Nothing
+			Me._Anexos_Terr_J = Nothing
+			Me._UsrCad_Terr_J = Nothing
+			Me._DataCad_Terr_J = Nothing
+			Me._UsrAlt_Terr_J = Nothing
+			Me._DataAlt_Terr_J = Nothing
+			Me._Observacao_Terr_J = Nothing
+			Me._AreaUtil_Terr_J = Nothing
+			Me._CodCateg_Terr_J = Nothing
+			Me._UnidArea_Terr_J = Nothing
+			Me._UnidLote_Terr_J = Nothing
+			Me._AreaAPP_Terr_J = Nothing
+			Me._AreaSaldo_Terr_J = Nothing
+			Me._AreaLote_Terr_J = Nothing
+			Me._ValorLote_Terr_J = Nothing
+			Me._InfraEstrutura_Terr_J = Nothing
+			Me._QtdeHabitante_Terr_J = Nothing
+			Me._RendaPerCapta_Terr_J = Nothing
+			Me._TipoArea_Terr_J = Nothing
+			Me._OrigemCad_Terr_J = Nothing
+			Me._ValorVGV_Terr_J = Nothing
+			Me._CodPesCorretor_Terr_J = Nothing
+			Me._QtdeLote_Terr_J = Nothing
+			Me._StatusArea_Terr_J = Nothing
+			Me._Numvtwf_Terr_J = Nothing
+			Me._CodOrigem_Terr_J = Nothing
+			Me._Ender_Terr_J = Nothing
+			Me._Setor_Terr_J = Nothing
+			Me._Cidade_Terr_J = Nothing
+			Me._Uf_Terr_J = Nothing
+			Me._Cep_Terr_J = Nothing
 		End Sub
 		
 		''' <summary>

@@ -1512,6 +1512,16 @@ Private _joins As JoinsProxy = Nothing
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumCapRH_tAcid_J = Nothing
+            _NumCAT_tAcid_J = Nothing
+            _Numero_tAcid_J = Nothing
+            _Nome_tAcid_J = Nothing
+            _NumBrr_tAcid_J = Nothing
+            _NumLogr_tAcid_J = Nothing
+            _Telefone_tAcid_J = Nothing
+            _DataAlt_tAcid_J = Nothing
+            _UsrAlt_tAcid_J = Nothing
+            _NumEnd_tAcid_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

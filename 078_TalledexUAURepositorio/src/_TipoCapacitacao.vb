@@ -856,6 +856,9 @@ Public MustInherit Class _TipoCapacitacao
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_TipCapaci_J = Nothing
+			_Descri_TipCapaci_J = Nothing
+			_Anexos_tipcapaci_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter,Optional Operand As DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -809,6 +809,11 @@ End Class
 
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Codigo_TComb_J = Nothing
+		_Descricao_TComb_J = Nothing
+		_DataAlt_TComb_J = Nothing
+		_UsrAlt_TComb_J = Nothing
+		_AtInat_TComb_J = Nothing
 	End Sub
 
 	''' <summary>

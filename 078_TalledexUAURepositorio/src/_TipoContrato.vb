@@ -987,6 +987,10 @@ return MyBase.LoadFromSql(strUAUADODB + s_Parameter, params, UAUADODB.CommandTyp
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Cod_TipCon_J = Nothing
+			Me._Descr_TipCon_J = Nothing
+			Me._AtInat_TipCon_J = Nothing
+			Me._TipoFaturamentoDireto_TipCon_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -521,6 +521,8 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Codigo_tipEvt_J = Nothing
+            _Desc_tipEvt_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Igual) As Talledex.UAU.DAL.JoinCondition

@@ -931,6 +931,13 @@ Public MustInherit Class _TipoImposto
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_Imp_J = Nothing
+			Me._Descr_Imp_J = Nothing
+			Me._DataCad_Imp_J = Nothing
+			Me._UsrCad_Imp_J = Nothing
+			Me._AtInat_Imp_J = Nothing
+			Me._TipoImposto_imp_J = Nothing
+			Me._Anexos_imp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

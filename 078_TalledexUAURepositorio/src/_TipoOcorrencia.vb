@@ -771,10 +771,17 @@ Public MustInherit Class _TipoOcorrencia
 
         ''' <summary>
         ''' Clears every condition on the JoinParameter, including ones created through TearOff. The
-        ''' cached condition fields of this wrapper still hold them until the wrapper is discarded.
+        ''' cached condition fields of this wrapper are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_Toc_J = Nothing
+            _Descricao_Toc_J = Nothing
+            _DataCad_Toc_J = Nothing
+            _UsrCad_Toc_J = Nothing
+            _Anexos_Toc_J = Nothing
+            _Movimentacao_Toc_J = Nothing
+            _Fixo_Toc_J = Nothing
         End Sub
 
 

@@ -621,6 +621,15 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_TipProc_J = Nothing
+            Me._Descri_TipProc_J = Nothing
+            Me._Depto_TipProc_J = Nothing
+            Me._UsrCad_TipProc_J = Nothing
+            Me._DtCad_TipProc_J = Nothing
+            Me._UsrAlt_TipProc_J = Nothing
+            Me._DtAlt_TipProc_J = Nothing
+            Me._Emp_TipProc_J = Nothing
+            Me._Anexos_Tipproc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -538,6 +538,9 @@ Public MustInherit Class _TipoRescisao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Codigo_Tres_J = Nothing
+            Me._Descricao_Tres_J = Nothing
+            Me._CodSefip_Tres_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

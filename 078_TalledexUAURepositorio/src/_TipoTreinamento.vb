@@ -791,11 +791,16 @@ Public MustInherit Class _TipoTreinamento
 		    End Sub		
 
 		    ''' <summary>
-		    ''' Clears the stored conditions but not the cached properties of this clause, which
-		    ''' keep returning the old conditions.
+		    ''' Clears the stored conditions and sets the cached properties of this clause back
+		    ''' to Nothing, so they register new conditions on their next read.
 		    ''' </summary>
 		    Protected Sub ClearJoinConditions()
 		        Me._joinparameter.JoinConditions.Clear()
+		        Me._Num_TipTre_J = Nothing
+		        Me._Descri_TipTre_J = Nothing
+		        Me._Anexos_Tiptre_J = Nothing
+		        Me._CodTreinaESocial_TipTre_J = Nothing
+		        Me._TipoTreinaESocial_TipTre_J = Nothing
 		    End Sub
 		    
 		    

@@ -923,6 +923,10 @@ Public MustInherit Class _TipoUnidade
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_Tun_J = Nothing
+			_Descricao_Tun_J = Nothing
+			_UsrAlt_TUn_J = Nothing
+			_DataAlt_TUn_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -879,6 +879,10 @@ Public MustInherit Class _TipoVacinas
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_TVac_J = Nothing
+            Me._Descricao_TVac_J = Nothing
+            Me._UsrCad_TVac_J = Nothing
+            Me._DataCad_TVac_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

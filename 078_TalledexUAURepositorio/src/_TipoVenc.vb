@@ -1511,6 +1511,19 @@ Public MustInherit Class _TipoVenc
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_tv_J = Nothing
+			_Descr_tv_J = Nothing
+			_Freq_tv_J = Nothing
+			_Fixo_tv_J = Nothing
+			_Dia_tv_J = Nothing
+			_Interv_tv_J = Nothing
+			_TipoInt_tv_J = Nothing
+			_TipoCont_tv_J = Nothing
+			_Inicio_tv_J = Nothing
+			_Util_tv_J = Nothing
+			_AtInat_tv_J = Nothing
+			_Anexos_Tv_J = Nothing
+			_AntProrr_tv_J = Nothing
 		End Sub
 		
 		''' <summary>

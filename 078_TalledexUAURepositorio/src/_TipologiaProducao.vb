@@ -482,6 +482,10 @@ Public Class JoinClause
 
     Protected Sub ClearJoinConditions()
         _joinparameter.JoinConditions.Clear()
+        _Codigo_tipprod_J = Nothing
+        _Descricao_tipprod_J = Nothing
+        _Anexos_tipprod_J = Nothing
+        _AtInat_tipprod_J = Nothing
     End Sub
     ''' <summary>
     ''' The key is the bare column name when FromJoinClause is Nothing (e.g. "Codigo_tipprod").

@@ -1464,6 +1464,21 @@ Public MustInherit Class _TituloDDA
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_tdda_J = Nothing
+            Me._IdDda_tdda_J = Nothing
+            Me._CpfCnpj_tdda_J = Nothing
+            Me._CodPes_tdda_J = Nothing
+            Me._Status_tdda_J = Nothing
+            Me._Valor_tdda_J = Nothing
+            Me._DtVencimento_tdda_J = Nothing
+            Me._CodigoBarra_tdda_J = Nothing
+            Me._NossoNumero_tdda_J = Nothing
+            Me._Mensagem_tdda_J = Nothing
+            Me._Mensagem2_tdda_J = Nothing
+            Me._CodigoProtesto_tdda_J = Nothing
+            Me._DiasProtesto_tdda_J = Nothing
+            Me._DtLimitePgto_tdda_J = Nothing
+            Me._NomeFornecedor_tdda_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -657,6 +657,12 @@ Public MustInherit Class _TransfAlmoxCentral
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._NumSai_ItemAlmC_J = Nothing
+            Me._EmpresaSai_ItemAlmC_J = Nothing
+            Me._Empresa_ItemAlmC_J = Nothing
+            Me._NumProc_ItemAlmC_J = Nothing
+            Me._ObraProc_ItemAlmC_J = Nothing
+            Me._CodInsProc_ItemAlmC_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _

@@ -581,6 +581,40 @@ Partial Public MustInherit Class _TransfBco
 	Protected Sub ClearJoinConditions()
 
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_tb_J = Nothing
+		_NumDoc_tb_J = Nothing
+		_Data_tb_J = Nothing
+		_BcoDeb_tb_J = Nothing
+		_ContaDeb_tb_J = Nothing
+		_BcoCred_tb_J = Nothing
+		_ContaCred_tb_J = Nothing
+		_Valor_tb_J = Nothing
+		_UsrAlt_tb_J = Nothing
+		_Obs_tb_J = Nothing
+		_Tipo_tb_J = Nothing
+		_Status_tb_J = Nothing
+		_HistLanc_tb_J = Nothing
+		_CategMovFin_tb_J = Nothing
+		_Anexos_Tb_J = Nothing
+		_UsrCad_tb_J = Nothing
+		_DataCad_tb_J = Nothing
+		_DataAlt_tb_J = Nothing
+		_NossoNumero_tb_J = Nothing
+		_FormaPgto_tb_J = Nothing
+		_TipoPgto_tb_J = Nothing
+		_CapDebito_tb_J = Nothing
+		_CapCredito_tb_J = Nothing
+		_EmpresaCred_tb_J = Nothing
+		_HistLancCred_tb_J = Nothing
+		_TipoTransf_tb_J = Nothing
+		_Externa_tb_J = Nothing
+		_ObraDeb_tb_J = Nothing
+		_ObraCred_tb_J = Nothing
+		_ConvenioConta_tb_J = Nothing
+		_CategMovFinDebito_tb_J = Nothing
+		_DataExtratoAud_tb_J = Nothing
+		_EnviarSPEDReinf_tb_J = Nothing
+		_CodigoTnrr_tb_J = Nothing
 
 	End Sub
 

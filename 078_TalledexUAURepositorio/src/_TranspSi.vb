@@ -1899,6 +1899,23 @@ Public MustInherit Class _TranspSi
     
     Protected Sub ClearJoinConditions()
       Me._joinparameter.JoinConditions.Clear()
+      Me._Empresa_TransSi_J = Nothing
+      Me._Numcot_TransSi_J = Nothing
+      Me._CodIns_TransSi_J = Nothing
+      Me._CondPag_TransSi_J = Nothing
+      Me._CodForn_TransSi_J = Nothing
+      Me._CapIns_TransSi_J = Nothing
+      Me._Obra_TransSi_J = Nothing
+      Me._Item_TransSi_J = Nothing
+      Me._Serv_TransSi_J = Nothing
+      Me._Prod_TransSi_J = Nothing
+      Me._Contrato_TransSi_J = Nothing
+      Me._Mes_TransSi_J = Nothing
+      Me._InsPl_TransSi_J = Nothing
+      Me._Valor_TransSi_J = Nothing
+      Me._Num_TransSi_J = Nothing
+      Me._NumContServico_TransSi_J = Nothing
+      Me._ItemItensContrato_TransSi_J = Nothing
     End Sub
     
     Public Overloads Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2076,10 +2076,23 @@ Public MustInherit Class _Transporte
 
 		''' <summary>
 		''' Clears the conditions on the shared JoinParameter, which affects every wrapper for this
-		''' alias. The _J fields cached in this wrapper are not cleared with them.
+		''' alias. The _J fields cached in this wrapper are set back to Nothing with them.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_Trans_J = Nothing
+			Me._Numcot_trans_J = Nothing
+			Me._CodIns_trans_J = Nothing
+			Me._CapIns_Trans_J = Nothing
+			Me._CondPag_trans_J = Nothing
+			Me._CodForn_trans_J = Nothing
+			Me._CodEmp_trans_J = Nothing
+			Me._Datavenc_trans_J = Nothing
+			Me._Valor_trans_J = Nothing
+			Me._Diluido_trans_J = Nothing
+			Me._HistLanc_Trans_J = Nothing
+			Me._CategMovFin_Trans_J = Nothing
+			Me._HistLancPago_Trans_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1477,6 +1477,17 @@ Public Class JoinClause
     ''' </summary>
     Protected Sub ClearJoinConditions()
         Me._joinparameter.JoinConditions.Clear()
+        Me._Empresa_Trans_J = Nothing
+        Me._Obra_trans_J = Nothing
+        Me._Numcot_trans_J = Nothing
+        Me._NumSimu_trans_J = Nothing
+        Me._CodIns_trans_J = Nothing
+        Me._CapIns_Trans_J = Nothing
+        Me._CondPag_trans_J = Nothing
+        Me._CodForn_trans_J = Nothing
+        Me._CodEmp_trans_J = Nothing
+        Me._Datavenc_trans_J = Nothing
+        Me._Valor_trans_J = Nothing
     End Sub
 
 	''' <summary>

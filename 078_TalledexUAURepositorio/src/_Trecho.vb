@@ -505,6 +505,12 @@ Public MustInherit Class _Trecho
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_Trec_J = Nothing
+			Me._Descricao_Trec_J = Nothing
+			Me._ValUnitario_Trec_J = Nothing
+			Me._UsrAlt_Trec_J = Nothing
+			Me._DataAlt_Trec_J = Nothing
+			Me._Anexos_Trec_J = Nothing
 		End Sub
 		
 		''' <summary>

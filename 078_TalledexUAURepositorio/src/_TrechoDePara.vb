@@ -878,6 +878,10 @@ End Class
 	
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._NumTrec_tredp_J = Nothing
+		Me._NumEmpB_tredp_J = Nothing
+		Me._NumTrecExterno_tredp_J = Nothing
+		Me._NumCid_tredp_J = Nothing
 	End Sub
 	
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -762,6 +762,11 @@ Public MustInherit Class _TrechoFuncionario
 			
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._NumTrec_TrecFunc_J = Nothing
+				Me._NumCapRH_TrecFunc_J = Nothing
+				Me._Qtde_TrecFunc_J = Nothing
+				Me._DataAlt_TrecFunc_J = Nothing
+				Me._UsrAlt_TrecFunc_J = Nothing
 			End Sub
 			
 			Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.IGUAL) as JoinCondition

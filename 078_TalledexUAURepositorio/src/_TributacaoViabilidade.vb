@@ -1357,6 +1357,17 @@ Public MustInherit Class _TributacaoViabilidade
         Protected Sub ClearJoinConditions()
 
             _joinparameter.JoinConditions.Clear()
+            _CodTipoTrib_tribviab_J = Nothing
+            _NumSet_tribviab_J = Nothing
+            _NumContEmpreeSet_tribviab_J = Nothing
+            _CodEmpreeSet_tribviab_J = Nothing
+            _EmpSet_tribviab_J = Nothing
+            _AliqBaseCSLL_tribviab_J = Nothing
+            _AliqBaseIR_tribviab_J = Nothing
+            _LimiteExcedenteIR_tribviab_J = Nothing
+            _AliqExcedenteIR_tribviab_J = Nothing
+            _UsrAlt_tribviab_J = Nothing
+            _DataAlt_tribviab_J = Nothing
 
         End Sub
 

@@ -2267,6 +2267,25 @@ End Class
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_tri_J = Nothing
+            Me._Num_tri_J = Nothing
+            Me._Tipo_tri_J = Nothing
+            Me._LoteRegistros_tri_J = Nothing
+            Me._Obs_tri_J = Nothing
+            Me._CodPgto_tri_J = Nothing
+            Me._CodPgtoVariacao_tri_J = Nothing
+            Me._Status_tri_J = Nothing
+            Me._DataComp_tri_J = Nothing
+            Me._TipoIdent_tri_J = Nothing
+            Me._Ident_tri_J = Nothing
+            Me._ValJuro_tri_J = Nothing
+            Me._ValMulta_tri_J = Nothing
+            Me._ValCorrecao_tri_J = Nothing
+            Me._LacreParcela_tri_J = Nothing
+            Me._Referencia_tri_J = Nothing
+            Me._DataVenc_tri_J = Nothing
+            Me._TipoImposto_tri_J = Nothing
+            Me._CodPes_tri_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter as UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

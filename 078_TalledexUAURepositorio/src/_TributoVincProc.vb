@@ -1793,6 +1793,19 @@ Public MustInherit Class _TributoVincProc
 		Protected Sub ClearJoinConditions()
 
 		    _joinparameter.JoinConditions.Clear()
+		    _Empresa_tvp_J = Nothing
+		    _NumTri_tvp_J = Nothing
+		    _TipoTri_tvp_J = Nothing
+		    _ObraProc_tvp_J = Nothing
+		    _NumProc_tvp_J = Nothing
+		    _NumParcProc_tvp_J = Nothing
+		    _NumCimp_tvp_J = Nothing
+		    _CodPgto_tvp_J = Nothing
+		    _TipoImposto_tvp_J = Nothing
+		    _CodPgtoVariacao_tvp_J = Nothing
+		    _Periodicidade_tvp_J = Nothing
+		    _DebitoScpInc_tvp_J = Nothing
+		    _EnviarMIT_tvp_J = Nothing
 
 		End Sub
 

@@ -1050,6 +1050,12 @@ Public MustInherit Class _UnidInsumoGeral
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._CodIns_UnIns_J = Nothing
+			Me._CodUn_UnIns_J = Nothing
+			Me._Padrao_UnIns_J = Nothing
+			Me._UsrCad_UnIns_J = Nothing
+			Me._DataCad_UnIns_J = Nothing
+			Me._AtInat_UnIns_J = Nothing
 		End Sub
 
 		''' <summary>

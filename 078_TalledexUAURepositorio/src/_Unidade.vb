@@ -1000,6 +1000,12 @@ Public MustInherit Class _Unidade
 		End Sub
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Cod_Un_J = Nothing
+			_Descricao_Un_J = Nothing
+			_AtInat_Un_J = Nothing
+			_Anexos_Un_J = Nothing
+			_TipoUnidade_Un_J = Nothing
+			_TipoControle_Un_J = Nothing
 		End Sub
 		''' <summary>
 		''' Conditions are keyed by column name. The key is bare when FromJoinClause is Nothing;

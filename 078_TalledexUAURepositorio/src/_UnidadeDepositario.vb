@@ -712,6 +712,16 @@ Public MustInherit Class _UnidadeDepositario
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_und_J = Nothing
+            Me._Prod_und_J = Nothing
+            Me._NumPer_und_J = Nothing
+            Me._CodPesUnp_Und_J = Nothing
+            Me._CodPes_und_J = Nothing
+            Me._PorcDeposito_Und_J = Nothing
+            Me._UsrCad_und_J = Nothing
+            Me._DataCad_und_J = Nothing
+            Me._TipoRepasse_und_J = Nothing
+            Me._PagarImpostoRetidoAdmAluguel_und_J = Nothing
         End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -50,12 +50,64 @@ Partial Public MustInherit Class _UnidadeDetalhe
         End Sub
 
         ''' <summary>
-        ''' Empties the shared dictionary only. The _..._J fields of this clause keep the
-        ''' conditions they already hold. TearOff reads after this build and register new ones,
+        ''' Empties the shared dictionary and sets the _..._J fields of this clause back to
+        ''' Nothing. TearOff reads after this build and register new ones,
         ''' because their lookups now miss.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_udt_J = Nothing
+            _Prod_udt_J = Nothing
+            _NumPer_udt_J = Nothing
+            _ComplEnd_udt_J = Nothing
+            _ReferEnd_udt_J = Nothing
+            _DiasAlugar_udt_J = Nothing
+            _PorcTaxaAdm_udt_J = Nothing
+            _ValCondominio_udt_J = Nothing
+            _CodPesCapta_udt_J = Nothing
+            _DataCapta_udt_J = Nothing
+            _UsrCad_udt_J = Nothing
+            _DataCad_udt_J = Nothing
+            _TipoContrato_udt_J = Nothing
+            _NumEdf_udt_J = Nothing
+            _NumFin_udt_J = Nothing
+            _NumBrrLogBrr_udt_J = Nothing
+            _NumLogrLogBrr_udt_J = Nothing
+            _Anuncio_udt_J = Nothing
+            _CodPesRespon_udt_J = Nothing
+            _ReterPrimAluguel_udt_J = Nothing
+            _NaoDeclaraDimob_udt_J = Nothing
+            _TipoImovel_Udt_J = Nothing
+            _Descr_udt_J = Nothing
+            _QtdeParcPrimAluguel_udt_J = Nothing
+            _PorcPrimAluguel_udt_J = Nothing
+            _QtdeAnuncio_udt_J = Nothing
+            _QtdeQuarto_udt_J = Nothing
+            _QtdeSuite_udt_J = Nothing
+            _QtdeGaragem_udt_J = Nothing
+            _TipoUnidShop_udt_J = Nothing
+            _NumLojaShop_udt_J = Nothing
+            _FrenteShop_udt_J = Nothing
+            _LarguraShop_udt_J = Nothing
+            _ProfundShop_udt_J = Nothing
+            _AreaUtilConstruida_udt_J = Nothing
+            _NumFatorLocal_udt_J = Nothing
+            _DataContrato_udt_J = Nothing
+            _UnidadesCRD_udt_J = Nothing
+            _ValorM2_udt_J = Nothing
+            _PorcentCRD_udt_J = Nothing
+            _AreaTotalConstruida_udt_J = Nothing
+            _NumEnd_udt_J = Nothing
+            _AreaTerreno_udt_J = Nothing
+            _QtdeBanheiros_udt_J = Nothing
+            _TipoImovelDAI_udt_J = Nothing
+            _NumQT_udt_J = Nothing
+            _Pavimento_udt_J = Nothing
+            _IdentificacaoOnus_udt_J = Nothing
+            _ClassificacaoDirecionamento_udt_J = Nothing
+            _StatusUnidade_udt_J = Nothing
+            _TipoUnidMultipropriedade_udt_J = Nothing
+            _NumUnidFisica_udt_J = Nothing
         End Sub
 
         ''' <summary>
@@ -105,13 +157,13 @@ Partial Public MustInherit Class _UnidadeDetalhe
 
         ''' <summary>
         ''' The first read may register a new condition in the shared join parameter, so reading
-        ''' this property has an effect. Later reads return the cached object even if the
-        ''' dictionary entry has since been cleared.
+        ''' this property has an effect. Later reads return the cached object until
+        ''' ClearJoinConditions resets the field.
         ''' </summary>
         Public ReadOnly Property Empresa_udt As Talledex.UAU.DAL.JoinCondition
             Get
                 ' The field test skips the tear-off call once a condition is cached. Clearing
-                ' the dictionary does not reset the field.
+                ' the dictionary through ClearJoinConditions also resets the field.
                 If _Empresa_udt_J Is Nothing Then
                     _Empresa_udt_J = Me.TearOff.Empresa_udt
                 End If

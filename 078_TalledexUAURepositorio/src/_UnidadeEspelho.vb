@@ -1454,6 +1454,18 @@ Public MustInherit Class _UnidadeEspelho
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_une_J = Nothing
+			Me._Num_une_J = Nothing
+			Me._NumProd_une_J = Nothing
+			Me._Caminho_une_J = Nothing
+			Me._DataCad_une_J = Nothing
+			Me._UsrCad_une_J = Nothing
+			Me._ChaveIcone_une_J = Nothing
+			Me._TamIcone_une_J = Nothing
+			Me._Descr_une_J = Nothing
+			Me._StatusUnid_une_J = Nothing
+			Me._DataImg_une_J = Nothing
+			Me._DataImgPortal_une_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -126,10 +126,79 @@ Partial Public MustInherit Class _UnidadePer
 		''' Remove as condições da clausula join na pesquisa
 		''' </summary>
 		Protected Sub ClearJoinConditions()
-			' Only the dictionary inside the JoinParameter is emptied. The conditions cached in
-			' the _J fields of this clause stay set, so a column property read afterwards returns
-			' its old object and does not put it back into the dictionary.
+			' The dictionary inside the JoinParameter is emptied and the _J fields of this clause
+			' are set back to Nothing, so a column property read afterwards puts a new object
+			' into the dictionary.
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_unid_J = Nothing
+			Me._Prod_unid_J = Nothing
+			Me._NumPer_unid_J = Nothing
+			Me._Obra_unid_J = Nothing
+			Me._Qtde_unid_J = Nothing
+			Me._Vendido_unid_J = Nothing
+			Me._Codigo_Unid_J = Nothing
+			Me._PorcentPr_Unid_J = Nothing
+			Me._C1_unid_J = Nothing
+			Me._C2_unid_J = Nothing
+			Me._C3_unid_J = Nothing
+			Me._C4_unid_J = Nothing
+			Me._C5_unid_J = Nothing
+			Me._C6_unid_J = Nothing
+			Me._C7_unid_J = Nothing
+			Me._C8_unid_J = Nothing
+			Me._C9_unid_J = Nothing
+			Me._C10_unid_J = Nothing
+			Me._C11_unid_J = Nothing
+			Me._C12_unid_J = Nothing
+			Me._C13_unid_J = Nothing
+			Me._C14_unid_J = Nothing
+			Me._C15_unid_J = Nothing
+			Me._C16_unid_J = Nothing
+			Me._C17_unid_J = Nothing
+			Me._C18_unid_J = Nothing
+			Me._C19_unid_J = Nothing
+			Me._C20_unid_J = Nothing
+			Me._C21_unid_J = Nothing
+			Me._C22_unid_J = Nothing
+			Me._C23_unid_J = Nothing
+			Me._C24_unid_J = Nothing
+			Me._C25_unid_J = Nothing
+			Me._C26_unid_J = Nothing
+			Me._C27_unid_J = Nothing
+			Me._C28_unid_J = Nothing
+			Me._C29_unid_J = Nothing
+			Me._C30_unid_J = Nothing
+			Me._C31_unid_J = Nothing
+			Me._C32_unid_J = Nothing
+			Me._C33_unid_J = Nothing
+			Me._C34_unid_J = Nothing
+			Me._C35_unid_J = Nothing
+			Me._C36_unid_J = Nothing
+			Me._C37_unid_J = Nothing
+			Me._C38_unid_J = Nothing
+			Me._C39_unid_J = Nothing
+			Me._C40_unid_J = Nothing
+			Me._C41_unid_J = Nothing
+			Me._C42_unid_J = Nothing
+			Me._C43_unid_J = Nothing
+			Me._C44_unid_J = Nothing
+			Me._C45_unid_J = Nothing
+			Me._Anexos_unid_J = Nothing
+			Me._Identificador_unid_J = Nothing
+			Me._UsrCad_unid_J = Nothing
+			Me._DataCad_unid_J = Nothing
+			Me._ValPreco_unid_J = Nothing
+			Me._FracaoIdeal_unid_J = Nothing
+			Me._NumObe_unid_J = Nothing
+			Me._ObjEspelhoTop_unid_J = Nothing
+			Me._ObjEspelhoLeft_unid_J = Nothing
+			Me._PorcentComissao_unid_J = Nothing
+			Me._CodTipProd_unid_J = Nothing
+			Me._NumCategStatus_unid_J = Nothing
+			Me._FracaoIdealDecimal_unid_J = Nothing
+			Me._DataEntregaChaves_unid_J = Nothing
+			Me._DataReconhecimentoReceitaMapa_unid_J = Nothing
+			Me._UnidadeVendidaDacao_unid_J = Nothing
 		End Sub
 
 

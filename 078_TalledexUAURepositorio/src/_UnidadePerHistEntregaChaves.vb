@@ -902,6 +902,14 @@ Public MustInherit Class _UnidadePerHistEntregaChaves
 		
                Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Num_unidhec_J = Nothing
+		Me._Empresa_unidhec_J = Nothing
+		Me._Prod_unidhec_J = Nothing
+		Me._NumPer_unidhec_J = Nothing
+		Me._DataEntregaChaves_unidhec_J = Nothing
+		Me._Observacao_unidhec_J = Nothing
+		Me._DataCad_unidhec_J = Nothing
+		Me._UsrCad_unidhec_J = Nothing
 	End Sub
 
 	Public function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

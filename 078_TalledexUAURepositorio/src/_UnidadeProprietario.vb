@@ -1662,11 +1662,25 @@ Public MustInherit Class _UnidadeProprietario
 
 		''' <summary>
 		''' Clears every condition on this JoinParameter, including ones created through the
-		''' column properties. Their cached JoinCondition references then point to conditions no
-		''' longer in the list.
+		''' column properties. Their cached JoinCondition references are set back to Nothing
+		''' too.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_unp_J = Nothing
+			_Prod_unp_J = Nothing
+			_NumPer_unp_J = Nothing
+			_CodPes_unp_J = Nothing
+			_PorcImovel_unp_J = Nothing
+			_UsrCad_unp_J = Nothing
+			_DataCad_unp_J = Nothing
+			_CobrarCPMF_unp_J = Nothing
+			_ParticipaSecuritizacao_unp_J = Nothing
+			_ParticipaCalcReceita_unp_J = Nothing
+			_DataVigencia_unp_J = Nothing
+			_NumSec_unp_J = Nothing
+			_RateiaBoleto_unp_J = Nothing
+			_EmpresaCalcReceita_unp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

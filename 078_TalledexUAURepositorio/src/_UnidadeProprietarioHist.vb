@@ -1821,11 +1821,24 @@ Public MustInherit Class _UnidadeProprietarioHist
 
         ''' <summary>
         ''' Removes every condition of this join, including those added through the column
-        ''' properties. Those properties may still hold conditions that are no longer in the
-        ''' join.
+        ''' properties, and sets their cached fields back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_unph_J = Nothing
+            Me._Empresa_unph_J = Nothing
+            Me._Prod_unph_J = Nothing
+            Me._NumPer_unph_J = Nothing
+            Me._CodPes_unph_J = Nothing
+            Me._PorcImovel_unph_J = Nothing
+            Me._UsrCad_unph_J = Nothing
+            Me._DataCad_unph_J = Nothing
+            Me._CobrarCPMF_unph_J = Nothing
+            Me._DataVigencia_unph_J = Nothing
+            Me._NumHist_unph_J = Nothing
+            Me._ParticipaSecuritizacao_unph_J = Nothing
+            Me._ParticipaCalcReceita_unph_J = Nothing
+            Me._EmpresaCalcReceita_unph_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

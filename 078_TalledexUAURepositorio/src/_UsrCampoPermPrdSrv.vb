@@ -864,6 +864,13 @@ Partial Public MustInherit Class _UsrCampoPermPrdSrv
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Usuario_ucp_J = Nothing
+			Me._Campo_ucp_J = Nothing
+			Me._Tabela_ucp_J = Nothing
+			Me._Empresa_ucp_J = Nothing
+			Me._Prod_ucp_J = Nothing
+			Me._UsrCad_ucp_J = Nothing
+			Me._DataCad_ucp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(Byval FromJoinClause As JoinClause, byval ColumnParameter As UAUADODB.Parameter, Optional byval Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -415,6 +415,8 @@ Public MustInherit Class _UsrGrpAtualizaBD
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _UsrGrp_ugabd_J = Nothing
+            _Tipo_ugabd_J = Nothing
         End Sub
 
         ''' <summary>

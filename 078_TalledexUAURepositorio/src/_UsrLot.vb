@@ -756,6 +756,11 @@ Partial Public MustInherit Class _UsrLot
 			
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._User_ul_J = Nothing
+				Me._Depto_ul_J = Nothing
+				Me._Cargo_ul_J = Nothing
+				Me._UsrAlt_Ul_J = Nothing
+				Me._DataAlt_Ul_J = Nothing
 			End Sub
 			
 			''' <summary>

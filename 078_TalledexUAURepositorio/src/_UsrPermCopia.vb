@@ -916,6 +916,10 @@ Public MustInherit Class _UsrPermCopia
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Usr_upc_J = Nothing
+            Me._UsrCopia_upc_J = Nothing
+            Me._UsrAlt_upc_J = Nothing
+            Me._DataAlt_upc_J = Nothing
         End Sub
     
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Igual) As JoinCondition

@@ -387,6 +387,10 @@ Public MustInherit Class _UsrPermEmailCorporativo
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._EmailRemetente_upec_J = Nothing
+            Me._Usr_upec_J = Nothing
+            Me._DataCad_upec_J = Nothing
+            Me._UsrCad_upec_J = Nothing
         End Sub
 
         ''' <summary>

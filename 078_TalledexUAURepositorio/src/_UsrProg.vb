@@ -347,6 +347,11 @@ Public Class JoinClause
     End Sub
     Protected Sub ClearJoinConditions() 
         Me._joinparameter.JoinConditions.Clear() 
+        Me._User_up_J = Nothing
+        Me._Prog_up_J = Nothing
+        Me._Atrib_up_J = Nothing
+        Me._Quem_up_J = Nothing
+        Me._DataCad_Up_J = Nothing
     End Sub
 
     Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 

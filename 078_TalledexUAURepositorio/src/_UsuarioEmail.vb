@@ -674,6 +674,15 @@ Public MustInherit Class _UsuarioEmail
 
 			Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_ServidorSmtp_UsrEmail_J = Nothing
+				_Usr_UsrEmail_J = Nothing
+				_UsuarioSMTP_UsrEmail_J = Nothing
+				_SenhaSMTP_UsrEmail_J = Nothing
+				_UsuarioProxy_UsrEmail_J = Nothing
+				_SenhaProxy_UsrEmail_J = Nothing
+				_TipoEnvio_UsrEmail_J = Nothing
+				_Token_UsrEmail_J = Nothing
+				_Remetente_UsrEmail_J = Nothing
 			End Sub
 
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

@@ -331,6 +331,8 @@ Public MustInherit Class _UsuarioMobile
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Login_usrm_J = Nothing
+			Me._DataCad_usrm_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition( FromJoinClause as JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

@@ -656,6 +656,10 @@ Public MustInherit Class _UsuarioPendenteUauWeb
         End Sub
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodPes_upweb_J = Nothing
+            Me._Login_upweb_J = Nothing
+            Me._Senha_upweb_J = Nothing
+            Me._DataSolicCad_upweb_J = Nothing
         End Sub
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 

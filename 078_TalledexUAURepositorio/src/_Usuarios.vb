@@ -2698,10 +2698,32 @@ Public MustInherit Class _Usuarios
 
         ''' <summary>
         ''' Clears conditions on the shared JoinParameter. Conditions cached in the _J fields of
-        ''' this wrapper are left as they are.
+        ''' this wrapper are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Login_usr_J = Nothing
+            Me._Nome_usr_J = Nothing
+            Me._Senha_usr_J = Nothing
+            Me._Status_usr_J = Nothing
+            Me._Grupo_usr_J = Nothing
+            Me._CodCompradorNet_usr_J = Nothing
+            Me._CodTelefoneNet_usr_J = Nothing
+            Me._CodLoginExpNet_usr_J = Nothing
+            Me._Anexos_usr_J = Nothing
+            Me._Email_usr_J = Nothing
+            Me._CodPes_usr_J = Nothing
+            Me._RepresentaGrupo_usr_J = Nothing
+            Me._LoginSiteuau_usr_J = Nothing
+            Me._SenhaSiteuau_usr_J = Nothing
+            Me._DataCad_usr_J = Nothing
+            Me._DataAlt_usr_J = Nothing
+            Me._UsrCad_Usr_J = Nothing
+            Me._UsrAlt_Usr_J = Nothing
+            Me._UsarSeguranca_Usr_J = Nothing
+            Me._RepresentaDepartamento_usr_J = Nothing
+            Me._DataloginUau_usr_J = Nothing
+            Me._UsuarioAD_usr_J = Nothing
         End Sub
 
         Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1015,6 +1015,14 @@ Public MustInherit Class _ValIdx
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._Idx_vi_J = Nothing
+			Me._Data_vi_J = Nothing
+			Me._Valor_vi_J = Nothing
+			Me._DataFim_vi_J = Nothing
+			Me._Anexos_vi_J = Nothing
+			Me._DataCad_vi_J = Nothing
+			Me._UsrCad_vi_J = Nothing
+			Me._TipoCadastro_vi_J = Nothing
 		End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

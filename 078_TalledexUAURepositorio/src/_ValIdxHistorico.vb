@@ -849,6 +849,14 @@ Public MustInherit Class _ValIdxHistorico
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_vih_J = Nothing
+			_Idx_vih_J = Nothing
+			_Valor_vih_J = Nothing
+			_DataIni_vih_J = Nothing
+			_DataFim_vih_J = Nothing
+			_DataCad_vih_J = Nothing
+			_UsrCad_vih_J = Nothing
+			_TipoCadastro_vih_J = Nothing
 		End Sub
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim columnFromjoin As string

@@ -934,6 +934,15 @@ Public MustInherit Class _ValoresResp
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_ValResp_J = Nothing
+			_NumForm_ValResp_J = Nothing
+			_NumPerg_ValResp_J = Nothing
+			_Resp_ValResp_J = Nothing
+			_ComObs_ValResp_J = Nothing
+			_Ordem_ValResp_J = Nothing
+			_ObsObrigatorio_ValResp_J = Nothing
+			_Peso_ValResp_J = Nothing
+			_Anexos_ValResp_J = Nothing
 		End Sub
 
 		''' <summary>

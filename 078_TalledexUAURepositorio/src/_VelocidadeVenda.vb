@@ -1680,6 +1680,19 @@ Public MustInherit Class _VelocidadeVenda
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._CodTipoUnid_VV_J = Nothing
+            Me._NumBloco_VV_J = Nothing
+            Me._Mes_VV_J = Nothing
+            Me._Qtde_VV_J = Nothing
+            Me._UsrCad_VV_J = Nothing
+            Me._DataCad_VV_J = Nothing
+            Me._UsrAlt_VV_J = Nothing
+            Me._DataAlt_VV_J = Nothing
+            Me._Valor_VV_J = Nothing
+            Me._Percentual_VV_J = Nothing
+            Me._QtdePerFisica_VV_J = Nothing
+            Me._ValorPerFisica_VV_J = Nothing
+            Me._PercPemFisica_VV_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1170,6 +1170,13 @@ Public MustInherit Class _Vencimentos
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_Vcto_J = Nothing
+			Me._Obra_Vcto_J = Nothing
+			Me._Processo_Vcto_J = Nothing
+			Me._Parcela_Vcto_J = Nothing
+			Me._NumVencimento_Vcto_J = Nothing
+			Me._Data_Vcto_J = Nothing
+			Me._Quem_Vcto_J = Nothing
 		End Sub
 	
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2508,6 +2508,28 @@ Public Class JoinClause
 
     Protected Sub ClearJoinConditions()
         Me._joinparameter.JoinConditions.Clear()
+        Me._Empresa_vrl_J = Nothing
+        Me._NumVen_Vrl_J = Nothing
+        Me._Obra_Vrl_J = Nothing
+        Me._NumParam_Vrl_J = Nothing
+        Me._Tipo_Vrl_J = Nothing
+        Me._NumParc_Vrl_J = Nothing
+        Me._Valor_Vrl_J = Nothing
+        Me._Juros_Vrl_J = Nothing
+        Me._Como_Vrl_J = Nothing
+        Me._IdxReaj_Vrl_J = Nothing
+        Me._Amort_Vrl_J = Nothing
+        Me._BeginEnd_Vrl_J = Nothing
+        Me._DtParc_Vrl_J = Nothing
+        Me._DtJuros_Vrl_J = Nothing
+        Me._DtReaj_Vrl_J = Nothing
+        Me._DtJurosComJuros_Vrl_J = Nothing
+        Me._DataSegJuros_vrl_J = Nothing
+        Me._PorcSegJuros_vrl_J = Nothing
+        Me._CarenciaAtraso_vrl_J = Nothing
+        Me._CarenciaAtrasoCorrecao_vrl_J = Nothing
+        Me._CobrarJurosProRata_vrl_J = Nothing
+        Me._CobrarJurosProRataPrimeiroMes_vrl_J = Nothing
     End Sub
 
 

@@ -3213,6 +3213,34 @@ Public MustInherit Class _VendaCarteira
 		End Sub		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_vc_J = Nothing
+			_Anexos_vc_J = Nothing
+			_StatusContrato_vc_J = Nothing
+			_NumeroContrato_vc_J = Nothing
+			_Descricao_vc_J = Nothing
+			_Empresa_vc_J = Nothing
+			_DataContrato_vc_J = Nothing
+			_CompradorCarteira_vc_J = Nothing
+			_RiscoContrato_vc_J = Nothing
+			_NumMven_vc_J = Nothing
+			_DataVenda_vc_J = Nothing
+			_ObraVenda_vc_J = Nothing
+			_UsrCad_vc_J = Nothing
+			_DataCad_vc_J = Nothing
+			_UsrAprov_vc_J = Nothing
+			_DataAprov_vc_J = Nothing
+			_UsrDesaprov_vc_J = Nothing
+			_DataDesaprov_vc_J = Nothing
+			_IdHistorico_vc_J = Nothing
+			_DtInicioVencimento_vc_J = Nothing
+			_DtFinalVencimento_vc_J = Nothing
+			_SomarDespesaVenda_vc_J = Nothing
+			_ConsiderarReceitaFinanceira_vc_J = Nothing
+			_GerarVendaAntecipacao_vc_J = Nothing
+			_Valor_vc_J = Nothing
+			_Produto_vc_J = Nothing
+			_PermitirReneg_vc_J = Nothing
+			_IdCrgc_vc_J = Nothing
 		End Sub
 
 		''' <summary>

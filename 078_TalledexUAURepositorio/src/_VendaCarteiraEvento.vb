@@ -997,6 +997,16 @@ MustInherit Public Class _VendaCarteiraEvento
         Protected Sub ClearJoinConditions()
 
             Me._joinparameter.JoinConditions.Clear()
+            Me._Id_vce_J = Nothing
+            Me._TipoRegistro_vce_J = Nothing
+            Me._DataGeracao_vce_J = Nothing
+            Me._UsuarioGeracao_vce_J = Nothing
+            Me._DataRetorno_vce_J = Nothing
+            Me._UsuarioProcessamentoRetorno_vce_J = Nothing
+            Me._ArquivoRemessa_vce_J = Nothing
+            Me._ArquivoRetorno_vce_J = Nothing
+            Me._StatusProcessamento_vce_J = Nothing
+            Me._Idvc_vce_J = Nothing
 
         End Sub
 

@@ -1642,6 +1642,22 @@ Public Overridable Property s_PercentualJuros_vcf As String
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Id_vcf_J = Nothing
+		Me._Idvc_vcf_J = Nothing
+		Me._CodOriginador_vcf_J = Nothing
+		Me._DescOriginador_vcf_J = Nothing
+		Me._InstCustodiante_vcf_J = Nothing
+		Me._NomeCustodiante_vcf_J = Nothing
+		Me._TaxaSpread_vcf_J = Nothing
+		Me._CaracteristicasEsp_vcf_J = Nothing
+		Me._ModalidadeOp_vcf_J = Nothing
+		Me._ModalidadeOpSub_vcf_J = Nothing
+		Me._NaturezaOp_vcf_J = Nothing
+		Me._OrigemRecurso_vcf_J = Nothing
+		Me._OrigemRecursoSub_vcf_J = Nothing
+		Me._ClasseRisco_vcf_J = Nothing
+		Me._TipoJuros_vcf_J = Nothing
+		Me._PercentualJuros_vcf_J = Nothing
 	End Sub
 
 	''' <summary>

@@ -1250,6 +1250,13 @@ End Property
 			End Sub			
 			Protected Sub ClearJoinConditions()
 				Me._joinparameter.JoinConditions.Clear()
+				Me._Id_vco_J = Nothing
+				Me._Idvc_vco_J = Nothing
+				Me._Empresa_vco_J = Nothing
+				Me._Obra_vco_J = Nothing
+				Me._PadraoCobranca_vco_J = Nothing
+				Me._UsrCad_vco_J = Nothing
+				Me._DataCad_vco_J = Nothing
 			End Sub
 
 			''' <summary>

@@ -929,10 +929,15 @@ End Class
 
        ''' <summary>
        ''' Clears the shared JoinParameter's conditions. The cached _..._J fields of this object
-       ''' still point at the removed conditions.
+       ''' are set back to Nothing as well.
        ''' </summary>
        Protected Sub ClearJoinConditions()
    		Me._joinparameter.JoinConditions.Clear()
+   		Me._Id_vcp_J = Nothing
+   		Me._Idvc_vcp_J = Nothing
+   		Me._Parcela_vcp_J = Nothing
+   		Me._UsrCad_vcp_J = Nothing
+   		Me._DataCad_vcp_J = Nothing
   		End Sub
 
    	Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1124,10 +1124,27 @@ Public MustInherit Class _VendaCarteiraProcPag
 
 		''' <summary>
 		''' Removes every condition of this join, including those cached in the fields below. Those
-		''' cached objects are then no longer part of the join.
+		''' fields are also set back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Id_vcproc_J = Nothing
+			Me._Idvc_vcproc_J = Nothing
+			Me._Empresa_vcproc_J = Nothing
+			Me._Obra_vcproc_J = Nothing
+			Me._NumProc_vcproc_J = Nothing
+			Me._InsumoPlanejado_vcproc_J = Nothing
+			Me._ItemProcesso_vcproc_J = Nothing
+			Me._Produto_vcproc_J = Nothing
+			Me._Contrato_vcproc_J = Nothing
+			Me._Item_vcproc_J = Nothing
+			Me._Comp_vcproc_J = Nothing
+			Me._Descricao_vcproc_J = Nothing
+			Me._UsrCad_vcproc_J = Nothing
+			Me._DataCad_vcproc_J = Nothing
+			Me._CodForn_vcproc_J = Nothing
+			Me._Valor_vcproc_J = Nothing
+			Me._DataProcPag_vcproc_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -494,11 +494,56 @@ Partial Public MustInherit Class _VendaCarteiraReceberRecebida
 		End Sub
 
 		''' <summary>
-		''' This clears only the shared condition dictionary. The per-column fields below keep
-		''' whatever condition they cached before the clear.
+		''' This clears the shared condition dictionary and sets the per-column fields below
+		''' back to Nothing.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Id_vcr_J = Nothing
+			_Idvc_vcr_J = Nothing
+			_Excluida_vcr_J = Nothing
+			_Empresa_vcr_J = Nothing
+			_Obra_vcr_J = Nothing
+			_NumVend_vcr_J = Nothing
+			_Tipo_vcr_J = Nothing
+			_NumParc_vcr_J = Nothing
+			_NumParcGer_vcr_J = Nothing
+			_DataContabil_vcr_J = Nothing
+			_DataEstorno_vcr_J = Nothing
+			_Cap_vcr_J = Nothing
+			_PadraoCobrancaOriginal_vcr_J = Nothing
+			_UsrCad_vcr_J = Nothing
+			_DataCad_vcr_J = Nothing
+			_UsrExclusao_vcr_J = Nothing
+			_TipoExclusao_vcr_J = Nothing
+			_Valor_vcr_J = Nothing
+			_ValorPrincipalPrice_vcr_J = Nothing
+			_CapJuros_vcr_J = Nothing
+			_VlJurosParc_vcr_J = Nothing
+			_ValorJurosPrice_vcr_J = Nothing
+			_VlJurosParcEmb_vcr_J = Nothing
+			_CapCorrecao_vcr_J = Nothing
+			_VlCorrecao_vcr_J = Nothing
+			_VlCorrecaoEmb_vcr_J = Nothing
+			_CapMulta_vcr_J = Nothing
+			_VlMulta_vcr_J = Nothing
+			_CapJurosAtr_vcr_J = Nothing
+			_VlJuros_vcr_J = Nothing
+			_CapCorrecaoAtr_vcr_J = Nothing
+			_VlCorrecaoAtr_vcr_J = Nothing
+			_CapDescontoAntec_vcr_J = Nothing
+			_VlrDescAdiant_vcr_J = Nothing
+			_CapTaxaBol_vcr_J = Nothing
+			_VlTaxaBol_vcr_J = Nothing
+			_CapDescontoCusta_vcr_J = Nothing
+			_ValDescontoCusta_vcr_J = Nothing
+			_ValDescontoImposto_vcr_J = Nothing
+			_CapRepasse_vcr_J = Nothing
+			_CapAcrescimo_vcr_J = Nothing
+			_CapDesconto_vcr_J = Nothing
+			_CapDescontoCondicional_vcr_J = Nothing
+			_Data_vcr_J = Nothing
+			_StatusEnvioParcelaFidc_vcr_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

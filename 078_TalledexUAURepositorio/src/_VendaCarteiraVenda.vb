@@ -447,6 +447,11 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 _joinparameter.JoinConditions.Clear()
+_Id_vcv_J = Nothing
+_Idvc_vcv_J = Nothing
+_Empresa_vcv_J = Nothing
+_Obra_vcv_J = Nothing
+_NumVend_vcv_J = Nothing
 
 End Sub
 

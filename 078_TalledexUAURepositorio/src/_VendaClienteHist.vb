@@ -1068,6 +1068,14 @@ Public MustInherit Class _VendaClienteHist
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_vch_J = Nothing
+		Me._Obra_vch_J = Nothing
+		Me._NumVend_vch_J = Nothing
+		Me._NumVhist_vch_J = Nothing
+		Me._CodPes_vch_J = Nothing
+		Me._Tipo_vch_J = Nothing
+		Me._PorcTitular_vch_J = Nothing
+		Me._EmiteBoleto_vch_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition

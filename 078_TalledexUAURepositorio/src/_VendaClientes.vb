@@ -985,6 +985,13 @@ Public MustInherit Class _VendaClientes
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_cven_J = Nothing
+			_Num_CVen_J = Nothing
+			_Obra_CVen_J = Nothing
+			_Cliente_CVen_J = Nothing
+			_Tipo_Cven_J = Nothing
+			_PorcTitular_Cven_J = Nothing
+			_EmiteBoleto_CVen_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As  JoinCondition

@@ -1976,6 +1976,20 @@ Public MustInherit Class _VendaDescontoImposto
 		#End Region	
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_vdi_J = Nothing
+			_Obra_vdi_J = Nothing
+			_NumVend_vdi_J = Nothing
+			_TipoParc_vdi_J = Nothing
+			_NumParc_vdi_J = Nothing
+			_NumParcGer_vdi_J = Nothing
+			_CodDescCon_vdi_J = Nothing
+			_CAP_vdi_J = Nothing
+			_ValBase_vdi_J = Nothing
+			_PorcImposto_vdi_J = Nothing
+			_ValImposto_vdi_J = Nothing
+			_HistLanc_vdi_J = Nothing
+			_Num_vdi_J = Nothing
+			_TipoImposto_vdi_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition

@@ -1522,6 +1522,21 @@ Public MustInherit Class _VendaDescontoImpostoHist
        ''' </summary>
        Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_vdih_J = Nothing
+            _Obra_vdih_J = Nothing
+            _NumVend_vdih_J = Nothing
+            _NumParc_vdih_J = Nothing
+            _TipoParc_vdih_J = Nothing
+            _NumParcGer_vdih_J = Nothing
+            _NumVhist_vdih_J = Nothing
+            _CodDescCon_vdih_J = Nothing
+            _ValBase_vdih_J = Nothing
+            _PorcImposto_vdih_J = Nothing
+            _ValImposto_vdih_J = Nothing
+            _CAP_vdih_J = Nothing
+            _HistLanc_vdih_J = Nothing
+            _Num_vdih_J = Nothing
+            _TipoImposto_vdih_J = Nothing
        End Sub       
 
 

@@ -610,6 +610,47 @@ Partial Public MustInherit Class _VendaDistrato
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_vdd_J = Nothing
+			Me._Obra_vdd_J = Nothing
+			Me._NumVend_vdd_J = Nothing
+			Me._NumVhist_vdd_J = Nothing
+			Me._DataCalculo_vdd_J = Nothing
+			Me._DataCad_vdd_J = Nothing
+			Me._UsrCad_vdd_J = Nothing
+			Me._DataAprov_vdd_J = Nothing
+			Me._UsrAprov_vdd_J = Nothing
+			Me._StatusAprov_vdd_J = Nothing
+			Me._EmpresaProc_vdd_J = Nothing
+			Me._ObraProc_vdd_J = Nothing
+			Me._NumProc_vdd_J = Nothing
+			Me._CorrigirProd_vdd_J = Nothing
+			Me._ComPlanoIdxProd_vdd_J = Nothing
+			Me._CodIdxProd_vdd_J = Nothing
+			Me._GrupoIdxProd_vdd_J = Nothing
+			Me._CorrigirParc_vdd_J = Nothing
+			Me._ComPlanoIdxParc_vdd_J = Nothing
+			Me._CodIdxParc_vdd_J = Nothing
+			Me._CorrigirCustaSeg_vdd_J = Nothing
+			Me._DevPorcMin_vdd_J = Nothing
+			Me._PorcMinRec_vdd_J = Nothing
+			Me._AbaterCustaSeg_vdd_J = Nothing
+			Me._AbaterDesc_vdd_J = Nothing
+			Me._NumParcDev_vdd_J = Nothing
+			Me._ValTotDistrato_vdd_J = Nothing
+			Me._ValCessao_vdd_J = Nothing
+			Me._Anexos_vdd_J = Nothing
+			Me._DataVenc_vdd_J = Nothing
+			Me._FrequenciaDia_vdd_J = Nothing
+			Me._GerarProcPgto_vdd_J = Nothing
+			Me._TipoDistrato_vdd_J = Nothing
+			Me._DataAssinatura_vdd_J = Nothing
+			Me._CategDistrato_vdd_J = Nothing
+			Me._PermitirGerarProcDistNaoAprov_vdd_J = Nothing
+			Me._EmpresaBanco_vdd_J = Nothing
+			Me._NumeroBanco_vdd_J = Nothing
+			Me._ContaBanco_vdd_J = Nothing
+			Me._Num_vdd_J = Nothing
+			Me._TipoAditivo_vdd_J = Nothing
 		End Sub
 
 		''' <summary>

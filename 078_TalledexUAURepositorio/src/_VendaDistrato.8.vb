@@ -13,8 +13,8 @@ Partial Public MustInherit Class _VendaDistrato
 
         ''' <summary>
         ''' Each property in JoinClause caches the condition that TearOff returns for one column in
-        ''' a private field. Repeated reads then avoid another TearOff lookup and always give back
-        ''' one shared object.
+        ''' a private field. Repeated reads then avoid another TearOff lookup and give back one
+        ''' shared object until ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property DataCalculo_vdd As JoinCondition
             Get
@@ -22,9 +22,9 @@ Partial Public MustInherit Class _VendaDistrato
                 ' Nothing and the next read asks TearOff again instead of reusing the empty
                 ' result.
                 If (Me._DataCalculo_vdd_J Is Nothing) Then
-                    ' From the first non-Nothing result on, this property always returns that same
-                    ' object. Changes a caller makes to it, such as its value or operand, are seen
-                    ' by every later reader of this JoinClause.
+                    ' From the first non-Nothing result on, this property returns that same object
+                    ' until ClearJoinConditions. Changes a caller makes to it, such as its value
+                    ' or operand, are seen by every later reader of this JoinClause.
                     Me._DataCalculo_vdd_J = TearOff.DataCalculo_vdd
                 End If
                 Return Me._DataCalculo_vdd_J
@@ -33,7 +33,7 @@ Partial Public MustInherit Class _VendaDistrato
 
         ''' <summary>
         ''' Same caching rule as DataCalculo_vdd. The first non-Nothing result from
-        ''' TearOff.DataCad_vdd is kept for the life of this JoinClause.
+        ''' TearOff.DataCad_vdd is kept until ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property DataCad_vdd As JoinCondition
             Get
@@ -358,8 +358,8 @@ Partial Public MustInherit Class _VendaDistrato
         End Property
 
         ''' <summary>
-        ''' Cached like the rest. This reads TearOff.Num_vdd once per JoinClause after a non-Nothing
-        ''' result.
+        ''' Cached like the rest. After a non-Nothing result, TearOff.Num_vdd is read again only
+        ''' after ClearJoinConditions.
         ''' </summary>
         Public ReadOnly Property Num_vdd As JoinCondition
             Get

@@ -1478,6 +1478,16 @@ Public MustInherit Class _VendaDistratoCustaSeg
 #Region "Nova Classe de Join"
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_vdcs_J = Nothing
+			_Obra_vdcs_J = Nothing
+			_NumVend_vdcs_J = Nothing
+			_NumVhist_vdcs_J = Nothing
+			_Tipo_vdcs_J = Nothing
+			_NumParc_vdcs_J = Nothing
+			_NumParcGer_vdcs_J = Nothing
+			_ValCorrig_vdcs_J = Nothing
+			_StatusDev_vdcs_J = Nothing
+			_NumVdd_vdcs_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

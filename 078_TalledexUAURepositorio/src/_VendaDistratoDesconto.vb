@@ -1509,6 +1509,17 @@ Public MustInherit Class _VendaDistratoDesconto
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_vdc_J = Nothing
+			_Obra_vdc_J = Nothing
+			_NumVend_vdc_J = Nothing
+			_NumVhist_vdc_J = Nothing
+			_Num_vdc_J = Nothing
+			_PorcDesc_vdc_J = Nothing
+			_TipoDesc_vdc_J = Nothing
+			_ValBase_vdc_J = Nothing
+			_Descr_vdc_J = Nothing
+			_Tipo_vdc_J = Nothing
+			_NumVdd_vdc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

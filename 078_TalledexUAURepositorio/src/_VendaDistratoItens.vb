@@ -1259,6 +1259,15 @@ Public MustInherit Class _VendaDistratoItens
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_vdi_J = Nothing
+			Me._Obra_vdi_J = Nothing
+			Me._NumVend_vdi_J = Nothing
+			Me._NumVhist_vdi_J = Nothing
+			Me._NumProd_vdi_J = Nothing
+			Me._CodPerson_vdi_J = Nothing
+			Me._ValMinimo_vdi_J = Nothing
+			Me._ValCorrigido_vdi_J = Nothing
+			Me._NumVdd_vdi_J = Nothing
 		End Sub
 
 		''' <summary>

@@ -1638,6 +1638,15 @@ Public MustInherit Class _VendaDistratoParc
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_vdp_J = Nothing
+            Me._Obra_vdp_J = Nothing
+            Me._NumVend_vdp_J = Nothing
+            Me._NumVhist_vdp_J = Nothing
+            Me._NumTipoVal_vdp_J = Nothing
+            Me._ValRec_vdp_J = Nothing
+            Me._ValRecCorrig_vdp_J = Nothing
+            Me._StatusDev_vdp_J = Nothing
+            Me._NumVdd_vdp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

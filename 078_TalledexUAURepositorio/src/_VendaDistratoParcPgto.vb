@@ -945,6 +945,14 @@ Public MustInherit Class _VendaDistratoParcPgto
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_vdpp_J = Nothing
+            _Obra_vdpp_J = Nothing
+            _NumVend_vdpp_J = Nothing
+            _NumVhist_vdpp_J = Nothing
+            _Num_vdpp_J = Nothing
+            _DataVenc_vdpp_J = Nothing
+            _ValParc_vdpp_J = Nothing
+            _NumVdd_vdpp_J = Nothing
         End Sub
 
         ''' <summary>

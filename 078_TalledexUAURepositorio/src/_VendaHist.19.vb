@@ -100,12 +100,116 @@ Partial Public MustInherit Class _VendaHist
         End Sub
 
         ''' <summary>
-        ''' This empties only the JoinParameter's condition collection. The per-column fields
-        ''' cached by the properties below are not reset. After this call those properties still
-        ''' return their earlier JoinCondition objects, which are no longer in the collection.
+        ''' This empties the JoinParameter's condition collection. The per-column fields
+        ''' cached by the properties below are set back to Nothing, so after this call those
+        ''' properties register new JoinCondition objects in the collection.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_vhist_J = Nothing
+            _Obra_vhist_J = Nothing
+            _NumVend_vhist_J = Nothing
+            _Num_vhist_J = Nothing
+            _UsrCad_vhist_J = Nothing
+            _DataCad_vhist_J = Nothing
+            _TipoMnt_vhist_J = Nothing
+            _NumNovaVend_vhist_J = Nothing
+            _Juros_vhist_J = Nothing
+            _Multa_vhist_J = Nothing
+            _CarenciaAtraso_vhist_J = Nothing
+            _RetroagirIdx_vhist_J = Nothing
+            _DataBaseResiduo_vhist_J = Nothing
+            _JurContrato_vhist_J = Nothing
+            _GerarResiduo_vhist_J = Nothing
+            _ReajusteAnual_vhist_J = Nothing
+            _CorrecaoProRata_vhist_J = Nothing
+            _CorrecaoAtr_vhist_J = Nothing
+            _AniversarioContr_vhist_J = Nothing
+            _PlanoIndexador_vhist_J = Nothing
+            _CarenciaAtrasoCorrecao_vhist_J = Nothing
+            _AntecipaCorrecao_vhist_J = Nothing
+            _CobrarJurosRecPosChave_vhist_J = Nothing
+            _DataMnt_vhist_J = Nothing
+            _ObraFiscal_vhist_J = Nothing
+            _MultaFracionada_vhist_J = Nothing
+            _AntecipaJurosLinear_vhist_J = Nothing
+            _PeriodoMesReajuste_vhist_J = Nothing
+            _Contrato_vhist_J = Nothing
+            _Vendedor_vhist_J = Nothing
+            _Cliente_vhist_J = Nothing
+            _ValorTot_vhist_J = Nothing
+            _ValDesconto_vhist_J = Nothing
+            _UsrCadVen_vhist_J = Nothing
+            _UsrStatus_vhist_J = Nothing
+            _IntExt_vhist_J = Nothing
+            _DataVen_vhist_J = Nothing
+            _StatusVen_vhist_J = Nothing
+            _ValAcrescimo_vhist_J = Nothing
+            _Adiantamento_vhist_J = Nothing
+            _StatusEscritura_vhist_J = Nothing
+            _StatusCobranca_vhist_J = Nothing
+            _ValCorretagem_vhist_J = Nothing
+            _ValLiberarCorretor_vhist_J = Nothing
+            _Anexos_vhist_J = Nothing
+            _DataCessao_vhist_J = Nothing
+            _DataCancel_vhist_J = Nothing
+            _CodDvg_vhist_J = Nothing
+            _NumFin_vhist_J = Nothing
+            _CobrarTaxaBol_vhist_J = Nothing
+            _DataCadVen_vhist_J = Nothing
+            _AlmoxCentral_vhist_J = Nothing
+            _TipoVenda_vhist_J = Nothing
+            _DiaRepasse_vhist_J = Nothing
+            _ValProvisaoCurto_vhist_J = Nothing
+            _ValProvisaoLongo_vhist_J = Nothing
+            _CapProvisaoCurto_vhist_J = Nothing
+            _CapProvisaoLongo_vhist_J = Nothing
+            _DataIniContrato_vhist_J = Nothing
+            _DataFimContrato_vhist_J = Nothing
+            _TipoFianca_vhist_J = Nothing
+            _Txt1Fianca_vhist_J = Nothing
+            _Txt2Fianca_vhist_J = Nothing
+            _Txt3Fianca_vhist_J = Nothing
+            _DataFianca_vhist_J = Nothing
+            _ValFianca_vhist_J = Nothing
+            _NomeSegIncendio_vhist_J = Nothing
+            _ApoliceSegIncendio_vhist_J = Nothing
+            _ValSegIncendio_vhist_J = Nothing
+            _DataVencSegIncendio_vhist_J = Nothing
+            _ValDescontoImposto_vhist_J = Nothing
+            _DataAprovacao_vhist_J = Nothing
+            _UsrAprovacao_vhist_J = Nothing
+            _HistLanc_vhist_J = Nothing
+            _HistLancRec_vhist_J = Nothing
+            _HistLancJurosCorrecao_vhist_J = Nothing
+            _ZerarCorrecaoNegativa_vhist_J = Nothing
+            _JuroAtrasoMensal_vhist_J = Nothing
+            _CorrecaoCrescente_vhist_J = Nothing
+            _SPEDPisCofins_vhist_J = Nothing
+            _CorrecaoAtrasoPerson_vhist_J = Nothing
+            _ContratoCEF_vhist_J = Nothing
+            _Atividade_vhist_J = Nothing
+            _ValProvisaoCurtoBaixa_vhist_J = Nothing
+            _ValProvisaoLongoBaixa_vhist_J = Nothing
+            _ValProvisaoCurtoCessao_vhist_J = Nothing
+            _ValProvisaoLongoCessao_vhist_J = Nothing
+            _CapProvisaoCurtoBaixa_vhist_J = Nothing
+            _CapProvisaoLongoBaixa_vhist_J = Nothing
+            _HistLancBaixaProvisao_vhist_J = Nothing
+            _Validador_vhist_J = Nothing
+            _JurosAnual_vhist_J = Nothing
+            _PeriodoMesJuros_vhist_J = Nothing
+            _ValPrestServico_vhist_J = Nothing
+            _AnteciparCorrecaoProxPer_vhist_J = Nothing
+            _ValDescontoReneg_vhist_J = Nothing
+            _ValAcrescimoReneg_vhist_J = Nothing
+            _ValRenegociado_vhist_J = Nothing
+            _PendenteValidarAlcada_vhist_J = Nothing
+            _RET_vhist_J = Nothing
+            _NumRet_vhist_J = Nothing
+            _NumCsf_vhist_J = Nothing
+            _UtilizarDescUltimaParc_vhist_J = Nothing
+            _DataAssinaturaCessao_vhist_J = Nothing
         End Sub
 
         ''' <summary>
@@ -550,8 +654,8 @@ Partial Public MustInherit Class _VendaHist
 
         ''' <summary>
         ''' There is one cache field per column of the history table. Each starts as Nothing and
-        ''' is filled on the first read of the matching property. ClearJoinConditions does not
-        ''' reset these fields.
+        ''' is filled on the first read of the matching property. ClearJoinConditions sets them
+        ''' back to Nothing.
         ''' </summary>
         Private _Empresa_vhist_J As Talledex.UAU.DAL.JoinCondition = Nothing
         Private _Obra_vhist_J As Talledex.UAU.DAL.JoinCondition = Nothing

@@ -907,6 +907,15 @@ Public MustInherit Class _VendaImposto
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_vimp_J = Nothing
+            Me._Obra_vimp_J = Nothing
+            Me._NumVend_vimp_J = Nothing
+            Me._CodDescCon_vimp_J = Nothing
+            Me._CAP_vimp_J = Nothing
+            Me._ValBase_vimp_J = Nothing
+            Me._PorcImposto_vimp_J = Nothing
+            Me._ValImposto_vimp_J = Nothing
+            Me._HistLanc_vimp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,

@@ -1161,6 +1161,16 @@ Inherits SqlClientEntity
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_vimph_J = Nothing
+			_Obra_vimph_J = Nothing
+			_NumVend_vimph_J = Nothing
+			_NumVhist_vimph_J = Nothing
+			_CodDescCon_vimph_J = Nothing
+			_CAP_vimph_J = Nothing
+			_ValBase_vimph_J = Nothing
+			_PorcImposto_vimph_J = Nothing
+			_ValImposto_vimph_J = Nothing
+			_HistLanc_vimph_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As _VendaImpostoHist.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1303,10 +1303,34 @@ Public MustInherit Class _VendaPlanejParametro
 
 		''' <summary>
 		''' Removes every condition of this join. Conditions already cached in the properties
-		''' below are not reset with them.
+		''' below are set back to Nothing with them.
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Num_vpp_J = Nothing
+			_Empresa_vpp_J = Nothing
+			_Obra_vpp_J = Nothing
+			_Mes_vpp_J = Nothing
+			_Prod_vpp_J = Nothing
+			_Contrato_vpp_J = Nothing
+			_Nven_vpp_J = Nothing
+			_Plano_vpp_J = Nothing
+			_DataVen_vpp_J = Nothing
+			_NumParcela_vpp_J = Nothing
+			_TipoPar_vpp_J = Nothing
+			_DataInicio_vpp_J = Nothing
+			_DataJuros_vpp_J = Nothing
+			_DataReaj_vpp_J = Nothing
+			_FixarData_vpp_J = Nothing
+			_PorcTipoParc_vpp_J = Nothing
+			_CodFreq_vpp_J = Nothing
+			_PossuiReaj_vpp_J = Nothing
+			_PorcJuros_vpp_J = Nothing
+			_AmortTipo_vpp_J = Nothing
+			_CodIdx_vpp_J = Nothing
+			_DtJurosComJuros_vpp_J = Nothing
+			_DataSegJuros_vpp_J = Nothing
+			_PorcSegJuros_vpp_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

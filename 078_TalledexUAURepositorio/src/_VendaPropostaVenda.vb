@@ -980,6 +980,13 @@ Public MustInherit Class _VendaPropostaVenda
            ''' </summary>
            Protected Sub ClearJoinConditions()
                Me._joinparameter.JoinConditions.Clear()
+               Me._Num_vpv_J = Nothing
+               Me._Empresa_vpv_J = Nothing
+               Me._Obra_vpv_J = Nothing
+               Me._NumVenda_vpv_J = Nothing
+               Me._NumProposta_vpv_J = Nothing
+               Me._DataCad_vpv_J = Nothing
+               Me._UsrCad_vpv_J = Nothing
            End Sub
 
            Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

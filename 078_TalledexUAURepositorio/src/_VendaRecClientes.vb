@@ -1219,6 +1219,13 @@ Public MustInherit Class _VendaRecClientes
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_vrc_J = Nothing
+            _Num_Vrc_J = Nothing
+            _Obra_Vrc_J = Nothing
+            _Cliente_Vrc_J = Nothing
+            _Tipo_Vrc_J = Nothing
+            _PorcTitular_Vrc_J = Nothing
+            _EmiteBoleto_Vrc_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

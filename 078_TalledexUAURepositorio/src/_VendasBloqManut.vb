@@ -1000,6 +1000,11 @@ Public MustInherit Class _VendasBloqManut
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_vbloq_J = Nothing
+            _Obra_vbloq_J = Nothing
+            _Num_Vbloq_J = Nothing
+            _UsrCad_vbloq_J = Nothing
+            _DataCad_vbloq_J = Nothing
         End Sub
 
         ''' <summary>

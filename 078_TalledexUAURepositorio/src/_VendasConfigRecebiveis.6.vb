@@ -485,6 +485,15 @@ Partial Public Class _VendasConfigRecebiveis
 		End Sub			
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear
+			Me._Empresa_vcr_J = Nothing
+			Me._Obra_vcr_J = Nothing
+			Me._NumVen_vcr_J = Nothing
+			Me._TipoContrato_vcr_J = Nothing
+			Me._TipoAmortizacao_vcr_J = Nothing
+			Me._IndicePreObra_vcr_J = Nothing
+			Me._IndicePosObra_vcr_J = Nothing
+			Me._JurosAnual_vcr_J = Nothing
+			Me._AplicacaoJuros_vcr_J = Nothing
 		End Sub			
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause , ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

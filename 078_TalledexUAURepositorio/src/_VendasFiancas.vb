@@ -1369,6 +1369,16 @@ Public MustInherit Class _VendasFiancas
         End Sub
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _ID_vf_J = Nothing
+            _Empresa_vf_J = Nothing
+            _Obra_vf_J = Nothing
+            _NumVen_vf_J = Nothing
+            _TipoFianca_vf_J = Nothing
+            _Txt1Fianca_vf_J = Nothing
+            _Txt2Fianca_vf_J = Nothing
+            _Txt3Fianca_vf_J = Nothing
+            _DataFianca_vf_J = Nothing
+            _ValFianca_vf_J = Nothing
         End Sub
         ''' <summary>
         ''' Adds a condition on a column of the joined table, or returns the existing one for the

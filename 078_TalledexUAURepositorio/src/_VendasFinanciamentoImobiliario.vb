@@ -956,6 +956,12 @@ Public MustInherit Class _VendasFinanciamentoImobiliario
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_vfi_J = Nothing
+			Me._Obra_vfi_J = Nothing
+			Me._NumVen_vfi_J = Nothing
+			Me._DataAssinatura_vfi_J = Nothing
+			Me._ValorFinanciado_vfi_J = Nothing
+			Me._ValorPreFinanciamento_vfi_J = Nothing
 		End Sub
     
         <ComVisible(False)> Public Class TearOffJoinParameter

@@ -2240,6 +2240,28 @@ Public MustInherit Class _VendasLogParc
 		''' <remarks></remarks>
 		Protected Sub ClearJoinConditions()
 		    _joinparameter.JoinConditions.Clear()
+		    _Empresa_vlp_J = Nothing
+		    _NumVen_Vlp_J = Nothing
+		    _Obra_Vlp_J = Nothing
+		    _NumParam_Vlp_J = Nothing
+		    _Tipo_Vlp_J = Nothing
+		    _NumParc_Vlp_J = Nothing
+		    _Valor_Vlp_J = Nothing
+		    _Juros_Vlp_J = Nothing
+		    _Como_Vlp_J = Nothing
+		    _IdxReaj_Vlp_J = Nothing
+		    _Amort_Vlp_J = Nothing
+		    _BeginEnd_Vlp_J = Nothing
+		    _DtParc_Vlp_J = Nothing
+		    _DtJuros_Vlp_J = Nothing
+		    _DtReaj_Vlp_J = Nothing
+		    _DtJurosComJuros_vlp_J = Nothing
+		    _DataSegJuros_vlp_J = Nothing
+		    _PorcSegJuros_vlp_J = Nothing
+		    _CarenciaAtraso_vlp_J = Nothing
+		    _CarenciaAtrasoCorrecao_vlp_J = Nothing
+		    _CobrarJurosProRata_vlp_J = Nothing
+		    _CobrarJurosProRataPrimeiroMes_Vlp_J = Nothing
 		End Sub
 		
 		''' <summary>

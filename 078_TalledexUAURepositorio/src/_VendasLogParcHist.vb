@@ -1423,11 +1423,34 @@ Public MustInherit Class _VendasLogParcHist
         End Sub
 
         ''' <summary>
-        ''' Clears the conditions held by the JoinParameter only. The _J cache fields of this
-        ''' instance keep their references.
+        ''' Clears the conditions held by the JoinParameter. The _J cache fields of this
+        ''' instance are also set back to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_vlp_J = Nothing
+            Me._Obra_Vlp_J = Nothing
+            Me._NumVen_Vlp_J = Nothing
+            Me._NumVhist_vlp_J = Nothing
+            Me._NumParam_Vlp_J = Nothing
+            Me._Tipo_Vlp_J = Nothing
+            Me._NumParc_Vlp_J = Nothing
+            Me._Valor_Vlp_J = Nothing
+            Me._Juros_Vlp_J = Nothing
+            Me._Como_Vlp_J = Nothing
+            Me._IdxReaj_Vlp_J = Nothing
+            Me._Amort_Vlp_J = Nothing
+            Me._BeginEnd_Vlp_J = Nothing
+            Me._DtParc_Vlp_J = Nothing
+            Me._DtJuros_Vlp_J = Nothing
+            Me._DtReaj_Vlp_J = Nothing
+            Me._DtJurosComJuros_Vlp_J = Nothing
+            Me._DataSegJuros_vlp_J = Nothing
+            Me._PorcSegJuros_vlp_J = Nothing
+            Me._CarenciaAtraso_vlp_J = Nothing
+            Me._CarenciaAtrasoCorrecao_vlp_J = Nothing
+            Me._CobrarJurosProRata_vlp_J = Nothing
+            Me._CobrarJurosProRataPrimeiroMes_vlp_J = Nothing
 
         End Sub
 

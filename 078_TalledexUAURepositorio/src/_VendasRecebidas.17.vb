@@ -7,8 +7,8 @@ Partial Public Class JoinClause
 
 	''' <summary>
 	''' Per-column cache for the properties below. Each field stays Nothing until its property is
-	''' first read. ClearJoinConditions does not reset these fields, so after a clear a property
-	''' still returns the object it cached before.
+	''' first read. ClearJoinConditions sets these fields back to Nothing, so after a clear a
+	''' property registers a new condition.
 	''' </summary>
 	Private _Empresa_vrec_J As Talledex.UAU.DAL.JoinCondition = Nothing
 
@@ -242,11 +242,102 @@ Partial Public Class JoinClause
 
 	''' <summary>
 	''' Empties the conditions stored on the join parameter. Conditions already cached in this
-	''' clause's fields or handed to callers stay as they are. Reading a column property after this
-	''' returns the old object and does not re-register it.
+	''' clause's fields are set back to Nothing; those handed to callers stay as they are.
+	''' Reading a column property after this registers a new condition.
 	''' </summary>
 	Protected Sub ClearJoinConditions()
 		_joinparameter.JoinConditions.Clear()
+		_Empresa_vrec_J = Nothing
+		_Num_VRec_J = Nothing
+		_Obra_VRec_J = Nothing
+		_Contrato_VRec_J = Nothing
+		_Vendedor_VRec_J = Nothing
+		_Cliente_VRec_J = Nothing
+		_ValorTot_VRec_J = Nothing
+		_Juros_VRec_J = Nothing
+		_Multa_VRec_J = Nothing
+		_Desconto_VRec_J = Nothing
+		_User_VRec_J = Nothing
+		_IntExt_VRec_J = Nothing
+		_Data_VRec_J = Nothing
+		_Status_VRec_J = Nothing
+		_UserStatus_VRec_J = Nothing
+		_Acrescimo_VRec_J = Nothing
+		_PlanoIndexador_VRec_J = Nothing
+		_JurContrato_VRec_J = Nothing
+		_Adiantamento_VRec_J = Nothing
+		_StatusEscritura_VRec_J = Nothing
+		_StatusCobranca_VRec_J = Nothing
+		_VlrCorretagem_VRec_J = Nothing
+		_VlrLiberarCorretor_VRec_J = Nothing
+		_ReajusteAnual_VRec_J = Nothing
+		_GerarResiduo_VRec_J = Nothing
+		_CarenciaAtraso_VRec_J = Nothing
+		_RetroagirIdx_VRec_J = Nothing
+		_DataBaseResiduo_Vrec_J = Nothing
+		_CorrecaoAtr_VRec_J = Nothing
+		_CorrecaoProRata_VRec_J = Nothing
+		_Anexos_Vrec_J = Nothing
+		_DataCessao_Vrec_J = Nothing
+		_DataCancel_Vrec_J = Nothing
+		_CodDvg_Vrec_J = Nothing
+		_NumFin_Vrec_J = Nothing
+		_AniversarioContr_Vrec_J = Nothing
+		_CobrarTaxaBol_Vrec_J = Nothing
+		_DataCad_Vrec_J = Nothing
+		_AlmoxCentral_Vrec_J = Nothing
+		_ObraFiscal_Vrec_J = Nothing
+		_TipoVenda_VRec_J = Nothing
+		_DiaRepasse_VRec_J = Nothing
+		_ValProvisaoCurto_Vrec_J = Nothing
+		_ValProvisaoLongo_VRec_J = Nothing
+		_CapProvisaoCurto_Vrec_J = Nothing
+		_CapProvisaoLongo_Vrec_J = Nothing
+		_CarenciaAtrasoCorrecao_Vrec_J = Nothing
+		_AntecipaCorrecao_Vrec_J = Nothing
+		_CobrarJurosRecPosChave_Vrec_J = Nothing
+		_DataIniContrato_Vrec_J = Nothing
+		_DataFimContrato_Vrec_J = Nothing
+		_TipoFianca_vrec_J = Nothing
+		_Txt1Fianca_vrec_J = Nothing
+		_Txt2Fianca_vrec_J = Nothing
+		_Txt3Fianca_vrec_J = Nothing
+		_DataFianca_vrec_J = Nothing
+		_ValFianca_vrec_J = Nothing
+		_NomeSegIncendio_vrec_J = Nothing
+		_ApoliceSegIncendio_vrec_J = Nothing
+		_ValSegIncendio_vrec_J = Nothing
+		_DataVencSegIncendio_vrec_J = Nothing
+		_MultaFracionada_Vrec_J = Nothing
+		_AntecipaJurosLinear_vrec_J = Nothing
+		_ValDescontoImposto_vrec_J = Nothing
+		_PeriodoMesReajuste_vrec_J = Nothing
+		_HistLanc_vrec_J = Nothing
+		_HistLancRec_vrec_J = Nothing
+		_HistLancJurosCorrecao_vrec_J = Nothing
+		_ZerarCorrecaoNegativa_vrec_J = Nothing
+		_JuroAtrasoMensal_vrec_J = Nothing
+		_CorrecaoCrescente_VRec_J = Nothing
+		_SPEDPisCofins_vrec_J = Nothing
+		_CorrecaoAtrasoPerson_vrec_J = Nothing
+		_ContratoCEF_vrec_J = Nothing
+		_Atividade_vrec_J = Nothing
+		_ValProvisaoCurtoBaixa_vrec_J = Nothing
+		_ValProvisaoLongoBaixa_vrec_J = Nothing
+		_ValProvisaoCurtoCessao_vrec_J = Nothing
+		_ValProvisaoLongoCessao_vrec_J = Nothing
+		_CapProvisaoCurtoBaixa_vrec_J = Nothing
+		_CapProvisaoLongoBaixa_vrec_J = Nothing
+		_HistLancBaixaProvisao_vrec_J = Nothing
+		_Validador_vrec_J = Nothing
+		_JurosAnual_vrec_J = Nothing
+		_PeriodoMesJuros_vrec_J = Nothing
+		_ValPrestServico_vrec_J = Nothing
+		_AnteciparCorrecaoProxPer_vrec_J = Nothing
+		_RET_vrec_J = Nothing
+		_NumRet_vrec_J = Nothing
+		_NumCsf_vrec_J = Nothing
+		_UtilizarDescUltimaParc_vrec_J = Nothing
 	End Sub
 
 	''' <summary>

@@ -21,7 +21,7 @@ Partial Public MustInherit Class _VendasRecebidas
                 ' TearOff again. An empty result is never cached, so callers can get Nothing
                 ' on one read and a condition on a later one.
                 If _Txt3Fianca_vrec_J Is Nothing Then
-                    ' Nothing in this class resets the field. Once it is set,
+                    ' ClearJoinConditions resets the field. Until then, once it is set,
                     ' TearOff.Txt3Fianca_vrec is not called again for this JoinClause
                     ' instance, even if TearOff would now hand back a different object.
                     _Txt3Fianca_vrec_J = TearOff.Txt3Fianca_vrec

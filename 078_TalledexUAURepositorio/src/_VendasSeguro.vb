@@ -1275,6 +1275,15 @@ Public MustInherit Class _VendasSeguro
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_vseg_J = Nothing
+			_Obra_vseg_J = Nothing
+			_NumVend_vseg_J = Nothing
+			_Tipo_vseg_J = Nothing
+			_PorTaxa_vseg_J = Nothing
+			_Valor_vseg_J = Nothing
+			_UsrCad_vseg_J = Nothing
+			_DataCad_vseg_J = Nothing
+			_Cap_vseg_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause,

@@ -1319,6 +1319,16 @@ Public MustInherit Class _VendasSeguroHist
 		
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_vsegh_J = Nothing
+			_Obra_vsegh_J = Nothing
+			_NumVend_vsegh_J = Nothing
+			_NumVhist_vsegh_J = Nothing
+			_Tipo_vsegh_J = Nothing
+			_PorTaxa_vsegh_J = Nothing
+			_Valor_vsegh_J = Nothing
+			_UsrCad_vsegh_J = Nothing
+			_DataCad_vsegh_J = Nothing
+			_Cap_vsegh_J = Nothing
 		End Sub
 		
 		''' <summary>

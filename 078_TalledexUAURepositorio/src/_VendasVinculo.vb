@@ -1377,6 +1377,14 @@ Public MustInherit Class _VendasVinculo
 		''' </summary>
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpresaLink_vvc_J = Nothing
+			Me._ObraLink_vvc_J = Nothing
+			Me._NumVendLink_vvc_J = Nothing
+			Me._Empresa_vvc_J = Nothing
+			Me._Obra_vvc_J = Nothing
+			Me._NumVend_vvc_J = Nothing
+			Me._UsrCad_vvc_J = Nothing
+			Me._DataCad_vvc_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

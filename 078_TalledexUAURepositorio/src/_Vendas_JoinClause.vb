@@ -49,12 +49,102 @@ Partial Public MustInherit Class _Vendas
         End Sub
 
         ''' <summary>
-        ''' Only the join parameter's conditions are removed. The backing fields of the column
-        ''' properties below keep any conditions they built earlier, and their getters return those
-        ''' instances without asking TearOff again.
+        ''' The join parameter's conditions are removed and the backing fields of the column
+        ''' properties below are set back to Nothing, so their getters ask TearOff again.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Empresa_ven_J = Nothing
+            _Obra_Ven_J = Nothing
+            _Num_Ven_J = Nothing
+            _Contrato_Ven_J = Nothing
+            _Vendedor_Ven_J = Nothing
+            _Cliente_Ven_J = Nothing
+            _ValorTot_Ven_J = Nothing
+            _Juros_Ven_J = Nothing
+            _Multa_Ven_J = Nothing
+            _Desconto_Ven_J = Nothing
+            _User_Ven_J = Nothing
+            _IntExt_Ven_J = Nothing
+            _Data_Ven_J = Nothing
+            _Status_Ven_J = Nothing
+            _UserStatus_Ven_J = Nothing
+            _Acrescimo_Ven_J = Nothing
+            _PlanoIndexador_Ven_J = Nothing
+            _JurContrato_ven_J = Nothing
+            _Adiantamento_ven_J = Nothing
+            _StatusEscritura_Ven_J = Nothing
+            _StatusCobranca_Ven_J = Nothing
+            _VlrCorretagem_Ven_J = Nothing
+            _VlrLiberarCorretor_Ven_J = Nothing
+            _ReajusteAnual_Ven_J = Nothing
+            _GerarResiduo_Ven_J = Nothing
+            _CarenciaAtraso_Ven_J = Nothing
+            _RetroagirIdx_Ven_J = Nothing
+            _DataBaseResiduo_Ven_J = Nothing
+            _CorrecaoAtr_Ven_J = Nothing
+            _CorrecaoProRata_Ven_J = Nothing
+            _Anexos_ven_J = Nothing
+            _DataCessao_Ven_J = Nothing
+            _DataCancel_Ven_J = Nothing
+            _CodDvg_Ven_J = Nothing
+            _NumFin_Ven_J = Nothing
+            _AniversarioContr_Ven_J = Nothing
+            _CobrarTaxaBol_Ven_J = Nothing
+            _DataCad_Ven_J = Nothing
+            _AlmoxCentral_Ven_J = Nothing
+            _ObraFiscal_Ven_J = Nothing
+            _TipoVenda_Ven_J = Nothing
+            _DiaRepasse_Ven_J = Nothing
+            _ValProvisaoCurto_Ven_J = Nothing
+            _ValProvisaoLongo_Ven_J = Nothing
+            _CapProvisaoCurto_Ven_J = Nothing
+            _CapProvisaoLongo_Ven_J = Nothing
+            _CarenciaAtrasoCorrecao_ven_J = Nothing
+            _AntecipaCorrecao_ven_J = Nothing
+            _CobrarJurosRecPosChave_ven_J = Nothing
+            _DataIniContrato_Ven_J = Nothing
+            _DataFimContrato_Ven_J = Nothing
+            _TipoFianca_ven_J = Nothing
+            _Txt1Fianca_ven_J = Nothing
+            _Txt2Fianca_ven_J = Nothing
+            _Txt3Fianca_ven_J = Nothing
+            _DataFianca_ven_J = Nothing
+            _ValFianca_ven_J = Nothing
+            _NomeSegIncendio_ven_J = Nothing
+            _ApoliceSegIncendio_ven_J = Nothing
+            _ValSegIncendio_ven_J = Nothing
+            _DataVencSegIncendio_ven_J = Nothing
+            _MultaFracionada_ven_J = Nothing
+            _AntecipaJurosLinear_ven_J = Nothing
+            _ValDescontoImposto_ven_J = Nothing
+            _PeriodoMesReajuste_ven_J = Nothing
+            _HistLanc_ven_J = Nothing
+            _HistLancRec_ven_J = Nothing
+            _HistLancJurosCorrecao_ven_J = Nothing
+            _ZerarCorrecaoNegativa_ven_J = Nothing
+            _JuroAtrasoMensal_ven_J = Nothing
+            _CorrecaoCrescente_ven_J = Nothing
+            _SPEDPisCofins_ven_J = Nothing
+            _CorrecaoAtrasoPerson_ven_J = Nothing
+            _ContratoCEF_ven_J = Nothing
+            _Atividade_ven_J = Nothing
+            _ValProvisaoCurtoBaixa_ven_J = Nothing
+            _ValProvisaoLongoBaixa_ven_J = Nothing
+            _ValProvisaoCurtoCessao_ven_J = Nothing
+            _ValProvisaoLongoCessao_ven_J = Nothing
+            _CapProvisaoCurtoBaixa_ven_J = Nothing
+            _CapProvisaoLongoBaixa_ven_J = Nothing
+            _HistLancBaixaProvisao_ven_J = Nothing
+            _Validador_ven_J = Nothing
+            _JurosAnual_ven_J = Nothing
+            _PeriodoMesJuros_ven_J = Nothing
+            _ValPrestServico_ven_J = Nothing
+            _AnteciparCorrecaoProxPer_ven_J = Nothing
+            _RET_ven_J = Nothing
+            _NumRet_ven_J = Nothing
+            _NumCsf_ven_J = Nothing
+            _UtilizarDescUltimaParc_ven_J = Nothing
         End Sub
 
         ''' <summary>
@@ -100,9 +190,9 @@ Partial Public MustInherit Class _Vendas
 
         Public ReadOnly Property Empresa_ven As JoinCondition
             Get
-                ' In this class the backing fields are only assigned inside these getters, so a
-                ' built condition is never replaced. If TearOff returned Nothing, the next read
-                ' would simply ask again.
+                ' In this class the backing fields are assigned only in these getters and in
+                ' ClearJoinConditions, so a built condition is replaced only after a clear. If
+                ' TearOff returned Nothing, the next read would simply ask again.
                 If _Empresa_ven_J Is Nothing Then
                     ' Going through Me.TearOff, not a field, guarantees the tear-off exists before
                     ' this call.

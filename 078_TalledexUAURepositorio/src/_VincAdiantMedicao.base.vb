@@ -904,6 +904,12 @@ Public MustInherit Class _VincAdiantMedicao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_AdMed_J = Nothing
+			Me._Contrato_AdMed_J = Nothing
+			Me._NumAdiant_AdMed_J = Nothing
+			Me._CodMed_AdMed_J = Nothing
+			Me._Valor_AdMed_J = Nothing
+			Me._CodMedOrigem_AdMed_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -676,6 +676,11 @@ Public MustInherit Class _VincControleNormas
 		
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Num_vnt_J = Nothing
+			Me._NumContNorma_vnt_J = Nothing
+			Me._CodComposicoes_vnt_J = Nothing
+			Me._CodInsumo_vnt_J = Nothing
+			Me._Origem_vnt_J = Nothing
 		End Sub
 		
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -630,6 +630,9 @@ Public MustInherit Class _VincDesViab
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_CodCatViab_vdv_J = Nothing
+			_Num_vdv_J = Nothing
+			_CategVinc_vdv_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1071,6 +1071,12 @@ Public MustInherit Class _VincProcVend
 
 		Protected Sub ClearJoinConditions()
 			_joinparameter.JoinConditions.Clear()
+			_Empresa_Vpv_J = Nothing
+			_Venda_Vpv_J = Nothing
+			_ObraVen_Vpv_J = Nothing
+			_Proc_Vpv_J = Nothing
+			_ObraProc_Vpv_J = Nothing
+			_EmpresaProc_Vpv_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

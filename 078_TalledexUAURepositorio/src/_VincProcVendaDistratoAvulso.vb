@@ -937,6 +937,13 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_vpvd_J = Nothing
+            Me._EmpresaVen_vpvd_J = Nothing
+            Me._ObraVen_vpvd_J = Nothing
+            Me._NumVen_Vpv_J = Nothing
+            Me._EmpresaProc_vpvd_J = Nothing
+            Me._ObraProc_vpvd_J = Nothing
+            Me._Proc_Vpv_J = Nothing
         End Sub
 
         ''' <summary>

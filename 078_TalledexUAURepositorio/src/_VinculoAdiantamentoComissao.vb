@@ -1424,6 +1424,15 @@ Public MustInherit Class _VinculoAdiantamentoComissao
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._NumAdc_vac_J = Nothing
+			Me._EmpresaCrtc_vac_J = Nothing
+			Me._CodPesCrtc_vac_J = Nothing
+			Me._ObraCrtc_vac_J = Nothing
+			Me._NumVendCrtc_vac_J = Nothing
+			Me._NumComissaoCtrc_vac_J = Nothing
+			Me._ValorVinculado_vac_J = Nothing
+			Me._DataCad_vac_J = Nothing
+			Me._UsrCad_vac_J = Nothing
 
 		End Sub
 

@@ -578,6 +578,8 @@ Public MustInherit Class _VinculoCategoriaWorkFlow
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_vcwf_J = Nothing
+            Me._Tipo_vcwf_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause,

@@ -1271,6 +1271,28 @@ Public MustInherit Class _VinculoEstoqueSIMob
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumVinc_reitensSI_J = Nothing
+            _NumReqEst_reitensSi_J = Nothing
+            _NumItemReq_reitensSi_J = Nothing
+            _EmpresaReqEst_reitensSi_J = Nothing
+            _ObraReqEst_reitensSi_J = Nothing
+            _InsumoItemReq_reitensSi_J = Nothing
+            _UnidadeItemReq_reitensSi_J = Nothing
+            _SaldoItemReq_reitensSi_J = Nothing
+            _QuantidadeItemReq_reitensSi_J = Nothing
+            _PrecoUnitItemReq_reitensSi_J = Nothing
+            _CasasDecItemReq_reitensSi_J = Nothing
+            _CategoriaInsumo_reitensSi_J = Nothing
+            _DescCategInsumo_reitensSi_J = Nothing
+            _CodContrato_reitensSi_J = Nothing
+            _Item_reitensSi_J = Nothing
+            _MesReferencia_reitensSi_J = Nothing
+            _NumeroItemContrato_reitensSi_J = Nothing
+            _Produto_reitensSi_J = Nothing
+            _DescProduto_reitensSi_J = Nothing
+            _Servico_reitensSi_J = Nothing
+            _DescServico_reitensSi_J = Nothing
+            _Percent_reitensSi_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -497,10 +497,16 @@ Public MustInherit Class _VinculoNotaVenda
 
         ''' <summary>
         ''' This removes every condition of the join, including those added through the
-        ''' tear-off. The cached condition fields of this wrapper are not cleared.
+        ''' tear-off. The cached condition fields of this wrapper are reset to Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _EmpresaNf_Vnv_J = Nothing
+            _NumVen_Vnv_J = Nothing
+            _ObraVen_Vnv_J = Nothing
+            _User_Vnv_J = Nothing
+            _Data_Vnv_J = Nothing
+            _NumNf_Vnv_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1172,6 +1172,16 @@ Public MustInherit Class _VinculoNotaVendaParcela
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_vnvp_J = Nothing
+            Me._Empresa_vnvp_J = Nothing
+            Me._NumNF_vnvp_J = Nothing
+            Me._ObraVend_vnvp_J = Nothing
+            Me._NumVend_vnvp_J = Nothing
+            Me._NumParc_vnvp_J = Nothing
+            Me._NumParcGer_vnvp_J = Nothing
+            Me._TipoParc_vnvp_J = Nothing
+            Me._UsrCad_vnvp_J = Nothing
+            Me._DataCad_vnvp_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1710,6 +1710,17 @@ Public MustInherit Class _VinculoNotaVendaParcelaHist
 
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_vnvp_J = Nothing
+            _NumVhist_vnvp_J = Nothing
+            _NumParc_vnvp_J = Nothing
+            _TipoParc_vnvp_J = Nothing
+            _NumParcGer_vnvp_J = Nothing
+            _Empresa_vnvp_J = Nothing
+            _ObraVend_vnvp_J = Nothing
+            _NumVend_vnvp_J = Nothing
+            _NumNF_vnvp_J = Nothing
+            _UsrCad_vnvp_J = Nothing
+            _DataCad_vnvp_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1515,6 +1515,22 @@ Public MustInherit Class _VinculoRecebePgtoDivAcompContratoVenda
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._EmpresaRpd_rpdacv_J = Nothing
+			Me._NumRecebRpd_rpdacv_J = Nothing
+			Me._TipoRpgRpd_rpdacv_J = Nothing
+			Me._NumContRpd_rpdacv_J = Nothing
+			Me._NumParcRpd_rpdacv_J = Nothing
+			Me._NumVendRpd_rpdacv_J = Nothing
+			Me._ObraRpd_rpdacv_J = Nothing
+			Me._ParcTypeRpd_rpdacv_J = Nothing
+			Me._TipoRpd_rpdacv_J = Nothing
+			Me._NumParcGerRpd_rpdacv_J = Nothing
+			Me._EmpresaAcv_rpdacv_J = Nothing
+			Me._ObraAcv_rpdacv_J = Nothing
+			Me._NumContratoAcv_rpdacv_J = Nothing
+			Me._NumAcompAcv_rpdacv_J = Nothing
+			Me._PorcTaxaAdm_rpdacv_J = Nothing
+			Me._ValorTaxaAdm_rpdacv_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -52,6 +52,8 @@ Public MustInherit Class _VinculoTrab
 
 	    Protected Sub ClearJoinConditions()
 		    _joinparameter.JoinConditions.Clear()
+		    _Codigo_VincT_J = Nothing
+		    _Descricao_VincT_J = Nothing
 	    End Sub
 
 	    Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition

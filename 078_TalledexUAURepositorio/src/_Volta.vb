@@ -1085,6 +1085,14 @@ Public MustInherit Class _Volta
 
 	Protected Sub ClearJoinConditions()
 		Me._joinparameter.JoinConditions.Clear()
+		Me._Empresa_vo_J = Nothing
+		Me._Obra_vo_J = Nothing
+		Me._Mes_vo_J = Nothing
+		Me._Quem_vo_J = Nothing
+		Me._Data_vo_J = Nothing
+		Me._Status_vo_J = Nothing
+		Me._TransfQtde_vo_J = Nothing
+		Me._TransfSolicPlanej_vo_J = Nothing
 	End Sub
 
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1677,6 +1677,22 @@ Partial Public MustInherit Class _VoltaAutomatico
         ''' </summary>
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _Num_va_J = Nothing
+            _Empresa_va_J = Nothing
+            _Obra_va_J = Nothing
+            _CodGrupoObr_va_J = Nothing
+            _AcaoPgtoSemQ_v_J = Nothing
+            _AcaoServicoNaoAcompanhado_va_J = Nothing
+            _AcaoDescartarPredecessorasServ_va_J = Nothing
+            _AcaoPedidosEmCotacao_va_J = Nothing
+            _AcaoEstoqueNaoAplicado_va_J = Nothing
+            _AcaoPgtoAcompEntrega_va_J = Nothing
+            _AcaoSolicitacaoReplan_va_J = Nothing
+            _AcaoSaldoSI_va_J = Nothing
+            _AcaoLiberarPlan_va_J = Nothing
+            _TipoFechamento_va_J = Nothing
+            _MesReferencia_va_J = Nothing
+            _PeriodoTransfSaldoSI_va_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -1211,6 +1211,14 @@ Public MustInherit Class _VoltaLogExecucao
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_vle_J = Nothing
+            Me._Obra_vle_J = Nothing
+            Me._Mes_vle_J = Nothing
+            Me._Num_vle_J = Nothing
+            Me._Tipo_vle_J = Nothing
+            Me._Log_vle_J = Nothing
+            Me._DataExecucao_vle_J = Nothing
+            Me._LogErro_vle_J = Nothing
         End Sub
 
         ''' <summary>

@@ -1089,6 +1089,17 @@ Public MustInherit Class _VoltaProUAU
 
 		Protected Sub ClearJoinConditions()
 			Me._joinparameter.JoinConditions.Clear()
+			Me._Empresa_vop_J = Nothing
+			Me._Obra_vop_J = Nothing
+			Me._Mes_vop_J = Nothing
+			Me._TransfQtdeServ_vop_J = Nothing
+			Me._TransfSiVerba_vop_J = Nothing
+			Me._TransfSiQtde_vop_J = Nothing
+			Me._TransfPedido_vop_J = Nothing
+			Me._TransfEstoque_vop_J = Nothing
+			Me._CopiarQtdePlanAc_vop_J = Nothing
+			Me._FecharMes_vop_J = Nothing
+			Me._LiberaPgtoObra_vop_J = Nothing
 		End Sub
 
 		''' <summary>

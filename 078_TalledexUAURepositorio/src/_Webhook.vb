@@ -1029,6 +1029,15 @@ Public MustInherit Class _Webhook
 
 		Protected Sub ClearJoinConditions()
 				_joinparameter.JoinConditions.Clear()
+				_Codigo_whook_J = Nothing
+				_Nome_whook_J = Nothing
+				_Url_whook_J = Nothing
+				_Hmacsecret_whook_J = Nothing
+				_DataCriacao_whook_J = Nothing
+				_UsuarioCriacao_whook_J = Nothing
+				_DataAlteracao_whook_J = Nothing
+				_UsuarioAlteracao_whook_J = Nothing
+				_CodigoEvento_whook_J = Nothing
 		End Sub
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -875,6 +875,12 @@ Partial Public MustInherit Class _WorkFlow
 		
         Protected Sub ClearJoinConditions()
             _joinparameter.JoinConditions.Clear()
+            _NumVcwf_Wkf_J = Nothing
+            _NumWorkflow_wkf_J = Nothing
+            _DataCad_wkf_J = Nothing
+            _UsrCad_wkf_J = Nothing
+            _Prazo_wkf_J = Nothing
+            _NumOco_wkf_J = Nothing
         End Sub
         
         Public Function AddJoinCondition(Byval FromJoinClause As JoinClause, Byval ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

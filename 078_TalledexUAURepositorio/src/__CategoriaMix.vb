@@ -1035,6 +1035,11 @@ Public MustInherit Class _CategoriaMix
 
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Num_mix_J = Nothing
+            Me._Desc_mix_J = Nothing
+            Me._AtInat_mix_J = Nothing
+            Me._DataCad_mix_J = Nothing
+            Me._UsrCad_mix_J = Nothing
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

@@ -2032,11 +2032,27 @@ Public MustInherit Class _ContaTributo
 
         ''' <summary>
         ''' This clears the conditions on the shared JoinParameter, so every wrapper over it
-        ''' sees an empty list. The per-column fields on this wrapper are not reset by this
-        ''' call.
+        ''' sees an empty list. The per-column fields on this wrapper are also set back to
+        ''' Nothing.
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Tipo_ct_J = Nothing
+            Me._Num_ct_J = Nothing
+            Me._Inscricao_ct_J = Nothing
+            Me._Apresentar_ct_J = Nothing
+            Me._Empresa_ct_J = Nothing
+            Me._ProdUnid_ct_J = Nothing
+            Me._NumPerUnid_ct_J = Nothing
+            Me._UsrCad_ct_J = Nothing
+            Me._DataCad_ct_J = Nothing
+            Me._RespFixo_ct_J = Nothing
+            Me._Anexos_ct_J = Nothing
+            Me._Descr_ct_J = Nothing
+            Me._NomeTitular_ct_J = Nothing
+            Me._EmpresaBanco_ct_J = Nothing
+            Me._NumeroBanco_ct_J = Nothing
+            Me._ContaBanco_ct_J = Nothing
         End Sub
 
         ''' <summary>

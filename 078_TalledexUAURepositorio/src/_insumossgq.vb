@@ -1384,6 +1384,14 @@ End Sub
 
 Protected Sub ClearJoinConditions()
 	_joinparameter.JoinConditions.Clear()
+	_CodInsumo_ins_J = Nothing
+	_Crite_ins_J = Nothing
+	_Especi_ins_J = Nothing
+	_Iden_ins_J = Nothing
+	_Orienta_ins_J = Nothing
+	_Obs_ins_J = Nothing
+	_Verifi_ins_J = Nothing
+	_Controlar_ins_J = Nothing
 End Sub
 
 Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition

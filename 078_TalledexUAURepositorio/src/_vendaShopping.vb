@@ -2070,6 +2070,21 @@ Public MustInherit Class _vendaShopping
         ''' </summary>
         Protected Sub ClearJoinConditions()
             Me._joinparameter.JoinConditions.Clear()
+            Me._Empresa_vsh_J = Nothing
+            Me._Obra_vsh_J = Nothing
+            Me._NumVend_vsh_J = Nothing
+            Me._CodAtividade_vsh_J = Nothing
+            Me._ContratoCto_vsh_J = Nothing
+            Me._BaseAluguelPercentual_vsh_J = Nothing
+            Me._Area_vsh_J = Nothing
+            Me._Frente_vsh_J = Nothing
+            Me._Profundidade_vsh_J = Nothing
+            Me._NumLocal_vsh_J = Nothing
+            Me._AluguelPercent_vsh_J = Nothing
+            Me._TipoReceitaInformada_vsh_J = Nothing
+            Me._ValBaseFPP_vsh_J = Nothing
+            Me._ValBaseCRD_vsh_J = Nothing
+            Me._ValPercenFPP_vsh_J = Nothing
         End Sub
 
 		Public Function AddJoinCondition(FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
