@@ -2802,8 +2802,8 @@ Public MustInherit Class _ContasReceberCalc
 	
 	Public Overloads Sub Delete()
 		Try			
-			' Forwards to Delete(info) with a newly constructed ContasReceberCalcInfo.
-			Dim objContasReceberCalcInfo As ContasReceberCalcInfo = New ContasReceberCalcInfo()				
+			' Forwards to Delete(info) with a snapshot of the current row.
+			Dim objContasReceberCalcInfo As ContasReceberCalcInfo = GetInfoData()				
 			Delete(objContasReceberCalcInfo)
 		Catch ex As Exception
 			Throw
@@ -2824,7 +2824,7 @@ Public MustInherit Class _ContasReceberCalc
 				' restored after it, so a caller walking the rows keeps its place.
 				MyBase.ArmazenarPosicaoEFiltro()
 				
-				Dim objContasReceberCalcInfoTemp As New ContasReceberCalcInfo()
+				Dim objContasReceberCalcInfoTemp As ContasReceberCalcInfo = objContasReceberCalcInfo
 				
 				MyBase.FindByPrimaryKey(objContasReceberCalcInfoTemp)				
 				If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF Then
