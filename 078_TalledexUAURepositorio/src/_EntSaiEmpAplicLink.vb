@@ -659,13 +659,13 @@ Public MustInherit Class _EntSaiEmpAplicLink
         End Sub
 
 	''' <summary>
-	''' Passes a newly created Info object, with none of its values set, to Delete.
+	''' Passes a snapshot of the current row (GetInfoData) to Delete.
 	''' </summary>
 	Public Sub Delete()
 
 		Try
 
-			Dim objEntSaiEmpAplicLinkInfo As New EntSaiEmpAplicLinkInfo()
+			Dim objEntSaiEmpAplicLinkInfo As EntSaiEmpAplicLinkInfo = GetInfoData()
 			Delete(objEntSaiEmpAplicLinkInfo)
 
 		Catch ex As Exception
@@ -690,7 +690,7 @@ Public MustInherit Class _EntSaiEmpAplicLink
                     ' RestaurarPosicaoFiltro puts them back once the row is gone.
                     MyBase.ArmazenarPosicaoEFiltro()
 
-                    Dim objEntSaiEmpAplicLinkInfoFilter As New EntSaiEmpAplicLinkInfo
+                    Dim objEntSaiEmpAplicLinkInfoFilter As EntSaiEmpAplicLinkInfo = objEntSaiEmpAplicLinkInfo
                     Call MyBase.FindByPrimaryKey(objEntSaiEmpAplicLinkInfoFilter)
 
                     If Not Me.DefaultView.EOF Then

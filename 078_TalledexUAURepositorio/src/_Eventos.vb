@@ -998,7 +998,7 @@ Public MustInherit Class _Eventos
     Public Overloads Sub Delete()
 
         Try
-			Dim objEventosInfo As EventosInfo = New EventosInfo()
+			Dim objEventosInfo As EventosInfo = GetInfoData()
 
 
 			Delete(objEventosInfo)
@@ -1019,7 +1019,7 @@ Public MustInherit Class _Eventos
 				' Position and filter are saved before the search moves the cursor and restored
 				' after it, so callers keep their current row and filter.
 				Me.ArmazenarPosicaoEFiltro()
-				Dim objEventosInfoPK As EventosInfo = New EventosInfo()
+				Dim objEventosInfoPK As EventosInfo = objEventosInfo
 
 				Me.FindByPrimaryKey(objEventosInfoPK)
 

@@ -911,8 +911,8 @@ Public MustInherit Class _LogInconsistencia
 
     Public Sub Delete()
         Try
-            ' Delegates to Delete with a new info object created here.
-            Dim objLogInconsistenciaInfo As LogInconsistenciaInfo = New LogInconsistenciaInfo
+            ' Delegates to Delete with a snapshot of the current row.
+            Dim objLogInconsistenciaInfo As LogInconsistenciaInfo = GetInfoData()
             Me.Delete(objLogInconsistenciaInfo)
         Catch ex As Exception
             Throw
@@ -933,7 +933,7 @@ Public MustInherit Class _LogInconsistencia
                 ' FindByPrimaryKey moves the current row, so position and filter were stored
                 ' first and are restored afterwards. Without that, the caller's cursor would
                 ' be left on the searched row.
-                Dim objLogInconsistencia = CType(New LogInconsistenciaInfo, LogInconsistenciaInfo)
+                Dim objLogInconsistencia = objLogInconsistenciaInfo
                 Me.FindByPrimaryKey(objLogInconsistencia)
                 ' At EOF no loaded row matched, and the recordset is left unchanged.
                 If (Not Me.DefaultView.EOF) Then

@@ -520,8 +520,8 @@ Public MustInherit Class _LogUsoSistema
 
         Try
 
-            ' The parameterless overload hands a new, empty info object to the overload below.
-            Dim objLogUsoSistemaInfo As LogUsoSistemaInfo = New LogUsoSistemaInfo
+            ' The parameterless overload hands a snapshot of the current row to the overload below.
+            Dim objLogUsoSistemaInfo As LogUsoSistemaInfo = GetInfoData()
 
             Delete(objLogUsoSistemaInfo)
 
@@ -551,7 +551,6 @@ Public MustInherit Class _LogUsoSistema
                 ' loaded rows.
                 MyBase.ArmazenarPosicaoEFiltro()
 
-                objLogUsoSistemaInfo = New LogUsoSistemaInfo
                 MyBase.FindByPrimaryKey(objLogUsoSistemaInfo)
 
                 If DefaultView.EOF = False Then

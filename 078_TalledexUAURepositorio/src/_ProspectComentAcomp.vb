@@ -537,7 +537,7 @@ Public MustInherit Class _ProspectComentAcomp
 
 	Public Sub Delete()
 		Try
-			Dim objProspectComentAcompInfo as new ProspectComentAcompInfo
+			Dim objProspectComentAcompInfo as ProspectComentAcompInfo = GetInfoData()
 			'Exclui o registro corrente
 			Delete(objProspectComentAcompInfo)
 		Catch generatedExceptionName As Exception
@@ -562,7 +562,7 @@ Public MustInherit Class _ProspectComentAcomp
 				Me.ArmazenarPosicaoEFiltro()
 			        
 		        'Exclui o objetivo
-                Dim objProspectComentAcompInfoDelete as ProspectComentAcompInfo = new ProspectComentAcompInfo
+                Dim objProspectComentAcompInfoDelete as ProspectComentAcompInfo = objProspectComentAcompInfo
 				Me.FindByPrimaryKey(objProspectComentAcompInfoDelete)
 				
 				If Not (Me.DefaultView.EOF) Then

@@ -656,12 +656,11 @@ Public MustInherit Class _SecuritizacaoEtapa
 	End Sub
 
 	''' <summary>
-	''' Delegates with a new, unfilled SecuritizacaoEtapaInfo, not with one read from the current
-	''' row.
+	''' Delegates with a SecuritizacaoEtapaInfo read from the current row by GetInfoData.
 	''' </summary>
 	Public Sub Delete()
 		Try
-			Dim objSecuritizacaoEtapaInfo As New SecuritizacaoEtapaInfo()
+			Dim objSecuritizacaoEtapaInfo As SecuritizacaoEtapaInfo = GetInfoData()
 			Delete(objSecuritizacaoEtapaInfo)
 		Catch
 			Throw
@@ -679,7 +678,7 @@ Public MustInherit Class _SecuritizacaoEtapa
 				' Position and filter are stored before the lookup and restored after it. Keep
 				' this pair around everything in between that moves the cursor.
 				MyBase.ArmazenarPosicaoEFiltro()
-				Dim objLocal As New SecuritizacaoEtapaInfo()
+				Dim objLocal As SecuritizacaoEtapaInfo = objSecuritizacaoEtapaInfo
 				MyBase.FindByPrimaryKey(objLocal)
 				If Not CType(Me.DefaultView, RecordsetClass).EOF Then
 					' Only the current row is deleted, and only that change is accepted. Other

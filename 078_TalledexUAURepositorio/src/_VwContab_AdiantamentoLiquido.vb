@@ -1398,12 +1398,12 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
     End Sub
 
     ''' <summary>
-    ''' Passes a newly created info object, with no values set, to Delete(info).
+    ''' Passes a snapshot of the current row (GetInfoData) to Delete(info).
     ''' </summary>
     Public Overloads Sub Delete()
         Try
 
-            Dim VwContab_AdiantamentoLiquidoInfo As New VwContab_AdiantamentoLiquidoInfo()
+            Dim VwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo = GetInfoData()
 
             Me.Delete(VwContab_AdiantamentoLiquidoInfo)
         Catch ex As Exception
@@ -1429,9 +1429,8 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
                 ' stored before it and restored at the end. The caller keeps its place in the
                 ' recordset.
                 MyBase.ArmazenarPosicaoEFiltro()
-                Dim oVwContab_AdiantamentoLiquidoInfo As New VwContab_AdiantamentoLiquidoInfo
-                ' The lookup receives a newly created info object, not the one passed to this
-                ' method.
+                Dim oVwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo = objVwContab_AdiantamentoLiquidoInfo
+                ' The lookup receives the info passed to this method, whose key names the row.
                 MyBase.FindByPrimaryKey(oVwContab_AdiantamentoLiquidoInfo)
 
                 If Not Me.DefaultView.EOF Then

@@ -1985,12 +1985,11 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 		End Sub
 		
 		''' <summary>
-		''' Passes a newly created, empty info to Delete(info). No key values from the caller are
-		''' involved.
+		''' Passes a snapshot of the current row (GetInfoData) to Delete(info).
 		''' </summary>
 		Public Overloads Sub Delete()
 			Try			
-				Dim objVwContab_AdiantamentoRubricaInfo As New VwContab_AdiantamentoRubricaInfo
+				Dim objVwContab_AdiantamentoRubricaInfo As VwContab_AdiantamentoRubricaInfo = GetInfoData()
     			
 				Delete(objVwContab_AdiantamentoRubricaInfo)                               
     			
@@ -2014,8 +2013,8 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 				If Not Me.RowCount = 0 Then						
 					' Saves the cursor and filter because FindByPrimaryKey repositions the cursor.
 					Me.ArmazenarPosicaoEFiltro()
-					Dim objInfo As New VwContab_AdiantamentoRubricaInfo
-					' FindByPrimaryKey is given a new info object, not the one passed in.
+					Dim objInfo As VwContab_AdiantamentoRubricaInfo = objVwContab_AdiantamentoRubricaInfo
+					' FindByPrimaryKey is given the info passed in, whose key names the row.
 					Me.FindByPrimaryKey(objInfo)
     							
 					' EOF means no matching row is loaded, so nothing is removed locally.

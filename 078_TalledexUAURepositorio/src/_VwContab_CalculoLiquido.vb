@@ -3656,9 +3656,8 @@ Public MustInherit Class _VwContab_CalculoLiquido
 	
 	Public Overloads Sub Delete()
 		Try
-			' Delegates with a newly constructed Info object; no value from the current row is
-			' copied into it here.
-			Dim objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo = New VwContab_CalculoLiquidoInfo()
+			' Delegates with a snapshot of the current row, read by GetInfoData.
+			Dim objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo = GetInfoData()
 			Delete(objVwContab_CalculoLiquidoInfo)
 		Catch ex As Exception
 			Throw
@@ -3677,7 +3676,7 @@ Public MustInherit Class _VwContab_CalculoLiquido
 				' cursor. Keep this call paired with RestaurarPosicaoFiltro below.
 				MyBase.ArmazenarPosicaoEFiltro()
 				
-				Dim objEntityDelete As VwContab_CalculoLiquidoInfo = New VwContab_CalculoLiquidoInfo()
+				Dim objEntityDelete As VwContab_CalculoLiquidoInfo = objVwContab_CalculoLiquidoInfo
 				MyBase.FindByPrimaryKey(objEntityDelete)
 				
 				' EOF after the search means no loaded row matched, and nothing is removed

@@ -3783,12 +3783,11 @@ Public MustInherit Class _VwContab_CalculoRubrica
 #Region "Delete"
 
     ''' <summary>
-    ''' A newly created info object is passed to the overload below. No value from the current
-    ''' row is copied into it first.
+    ''' A snapshot of the current row (GetInfoData) is passed to the overload below.
     ''' </summary>
     Public Overloads Sub Delete()
 
-    Dim objVwContab_CalculoRubricaInfo As New VwContab_CalculoRubricaInfo
+    Dim objVwContab_CalculoRubricaInfo As VwContab_CalculoRubricaInfo = GetInfoData()
         Try
 
             Delete(objVwContab_CalculoRubricaInfo)
@@ -3815,7 +3814,7 @@ Public MustInherit Class _VwContab_CalculoRubrica
             ' RestaurarPosicaoFiltro can put the caller's view back afterwards.
             ArmazenarPosicaoEFiltro()
             
-            Dim objChaveInfo As New VwContab_CalculoRubricaInfo
+            Dim objChaveInfo As VwContab_CalculoRubricaInfo = objVwContab_CalculoRubricaInfo
             Me.FindByPrimaryKey(objChaveInfo)
             If Not Me.DefaultView.EOF Then
             

@@ -1542,7 +1542,7 @@ Inherits SqlClientEntity
     
     Public Overloads Sub Delete()
         Try
-            Dim objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo = New VwContab_DecimoTerceiroLiquidoInfo()
+            Dim objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo = GetInfoData()
             
             Me.Delete(objVwContab_DecimoTerceiroLiquidoInfo)
 	
@@ -1569,7 +1569,7 @@ Inherits SqlClientEntity
                 ' throws, the restore is not reached.
                 ArmazenarPosicaoEFiltro()
             
-                Dim objVwContab_DecimoTerceiroLiquidoInfoFind As New VwContab_DecimoTerceiroLiquidoInfo()
+                Dim objVwContab_DecimoTerceiroLiquidoInfoFind As VwContab_DecimoTerceiroLiquidoInfo = objVwContab_DecimoTerceiroLiquidoInfo
 
                 Me.FindByPrimaryKey(objVwContab_DecimoTerceiroLiquidoInfoFind)
             

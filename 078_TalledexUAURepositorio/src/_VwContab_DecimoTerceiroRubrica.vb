@@ -2939,12 +2939,12 @@ Partial Public MustInherit Class _VwContab_DecimoTerceiroRubrica
 
 
 		''' <summary>
-		''' Passes a newly constructed info object to the overload below.
+		''' Passes a snapshot of the current row (GetInfoData) to the overload below.
 		''' </summary>
 		Public Overloads Sub Delete()
 
 			Try   
-				Dim objVwContab_DecimoTerceiroRubricaInfo As VwContab_DecimoTerceiroRubricaInfo = New VwContab_DecimoTerceiroRubricaInfo()				
+				Dim objVwContab_DecimoTerceiroRubricaInfo As VwContab_DecimoTerceiroRubricaInfo = GetInfoData()				
 				Delete(objVwContab_DecimoTerceiroRubricaInfo)
 			Catch ex As Exception
 				Throw
@@ -2967,7 +2967,7 @@ Partial Public MustInherit Class _VwContab_DecimoTerceiroRubrica
 					' RestaurarPosicaoFiltro put them back whether or not a row was found.
 					Me.ArmazenarPosicaoEFiltro()
 				
-					Dim objVwContab_DecimoTerceiroRubricaInfoAux As VwContab_DecimoTerceiroRubricaInfo = New VwContab_DecimoTerceiroRubricaInfo()
+					Dim objVwContab_DecimoTerceiroRubricaInfoAux As VwContab_DecimoTerceiroRubricaInfo = objVwContab_DecimoTerceiroRubricaInfo
 					Me.FindByPrimaryKey(objVwContab_DecimoTerceiroRubricaInfoAux)
 
 					' Eof means no row with that key is loaded, so there is nothing to remove

@@ -1989,7 +1989,7 @@ Public MustInherit Class _VwContab_FeriasLiquido
 
 	Public Overloads Sub Delete()
 		Try
-			Dim objVwContab_FeriasLiquidoInfo As New VwContab_FeriasLiquidoInfo()
+			Dim objVwContab_FeriasLiquidoInfo As VwContab_FeriasLiquidoInfo = GetInfoData()
 			Delete(objVwContab_FeriasLiquidoInfo)
 		Catch ex As Exception
 			Throw
@@ -2006,7 +2006,7 @@ Public MustInherit Class _VwContab_FeriasLiquido
 				' FindByPrimaryKey moves the current row, so the search sits between
 				' ArmazenarPosicaoEFiltro and RestaurarPosicaoFiltro. Keep the two calls paired.
 				MyBase.ArmazenarPosicaoEFiltro()
-				Dim objInfoBusca As New VwContab_FeriasLiquidoInfo()
+				Dim objInfoBusca As VwContab_FeriasLiquidoInfo = objVwContab_FeriasLiquidoInfo
 				MyBase.FindByPrimaryKey(objInfoBusca)
 				If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF Then
 					' The current row is deleted, and AcceptChanges is applied with

@@ -1481,11 +1481,11 @@ Public MustInherit Class _VwContab_FeriasRubrica
 		End Sub
 
 		''' <summary>
-		''' Delegates to Delete(info), passing a newly constructed info object.
+		''' Delegates to Delete(info), passing a snapshot of the current row (GetInfoData).
 		''' </summary>
 		Public Overloads Sub Delete()
 			Try
-				Dim objVwContab_FeriasRubricaInfo As New VwContab_FeriasRubricaInfo()
+				Dim objVwContab_FeriasRubricaInfo As VwContab_FeriasRubricaInfo = GetInfoData()
 				Delete(objVwContab_FeriasRubricaInfo)
 			Catch ex As Exception
 				Throw
@@ -1505,7 +1505,7 @@ Public MustInherit Class _VwContab_FeriasRubrica
 					' RestaurarPosicaoFiltro puts both back afterwards, so the caller keeps its
 					' place.
 					MyBase.ArmazenarPosicaoEFiltro()
-					Dim objInfo As New VwContab_FeriasRubricaInfo()
+					Dim objInfo As VwContab_FeriasRubricaInfo = objVwContab_FeriasRubricaInfo
 					MyBase.FindByPrimaryKey(objInfo)
 					' Nothing is removed locally when the key is not among the loaded rows.
 					If Not Me.DefaultView.EOF Then

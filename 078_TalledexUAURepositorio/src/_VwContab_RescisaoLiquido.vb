@@ -1325,9 +1325,9 @@ Inherits SqlClientEntity
 	''</summary>
 	Public Overloads Sub Delete()
 		Try
-			' The parameterless overload passes a freshly created info object to the overload
+			' The parameterless overload passes a snapshot of the current row to the overload
 			' below.
-			Dim objVwContab_RescisaoLiquidoInfo As VwContab_RescisaoLiquidoInfo = New VwContab_RescisaoLiquidoInfo
+			Dim objVwContab_RescisaoLiquidoInfo As VwContab_RescisaoLiquidoInfo = GetInfoData()
 			Call Delete(objVwContab_RescisaoLiquidoInfo)
 		Catch ex As Exception
 			Throw
@@ -1347,7 +1347,7 @@ Inherits SqlClientEntity
 				' The position and filter are saved before the search and restored after it, so
 				' the caller's cursor and filter survive the removal of the loaded row.
 				MyBase.ArmazenarPosicaoEFiltro()
-				Dim _info As New VwContab_RescisaoLiquidoInfo
+				Dim _info As VwContab_RescisaoLiquidoInfo = objVwContab_RescisaoLiquidoInfo
 				MyBase.FindByPrimaryKey(_info)
 				If Not Me.DefaultView.EOF Then
 					' Only the current row, the one the search landed on, is deleted and then

@@ -2848,11 +2848,11 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 	End Sub
 
 	''' <summary>
-	''' The parameterless overload forwards a newly built info to Delete(info).
+	''' The parameterless overload forwards a snapshot of the current row to Delete(info).
 	''' </summary>
 	Public Overloads Sub Delete()
 		Try
-			Dim objVwContab_RescisaoRubricaInfo As New VwContab_RescisaoRubricaInfo()
+			Dim objVwContab_RescisaoRubricaInfo As VwContab_RescisaoRubricaInfo = GetInfoData()
 			Delete(objVwContab_RescisaoRubricaInfo)
 		Catch ex As Exception
 			Throw
@@ -2871,7 +2871,7 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 				' Position and filter are saved before FindByPrimaryKey moves the cursor, and
 				' restored afterwards. The caller keeps its place among the remaining rows.
 				MyBase.ArmazenarPosicaoEFiltro()
-				Dim objInfo As New VwContab_RescisaoRubricaInfo()
+				Dim objInfo As VwContab_RescisaoRubricaInfo = objVwContab_RescisaoRubricaInfo
 				MyBase.FindByPrimaryKey(objInfo)
 				' EOF after the lookup means no matching loaded row, so nothing is removed
 				' from the local set.
