@@ -826,9 +826,10 @@ Public MustInherit Class _DiarioObra
 	''' </summary>
 	''' <param name="Index">numero de 1 até N</param>
 	Public Sub Item(ByVal Index As Integer)
-		' An Index at or past Rowcount steps Rowcount - 1 times from the first row. Zero or a
-		' negative Index stays on the first row. Any other Index moves the cursor Index times
-		' from the first row, so with five rows Item(2) lands on the third row.
+		' An Index at or past Rowcount steps Rowcount - 1 times from the first row, landing on
+		' the last row. Zero or a negative Index stays on the first row. Any other Index moves
+		' the cursor Index - 1 times from the first row, so with five rows Item(2) lands on the
+		' second row.
 		If Index >= Me.Rowcount Then
 			Me.Rewind()
 			For i As Integer = 0 To Me.Rowcount - 2
@@ -844,7 +845,7 @@ Public MustInherit Class _DiarioObra
 		End If
 
 		Me.Rewind()
-		For i As Integer = 0 To Index-1
+		For i As Integer = 0 To Index-2
 			Me.MoveNext()
 		Next
 	End Sub
