@@ -4963,7 +4963,7 @@ CREATE TABLE [DistribuicaoLucro] (
     [CapDebito_dl] VARCHAR(30),
     [CategMovFin_dl] VARCHAR(5),
     [NumContratoEspecial_dl] INT,
-    [GerarDocFiscalAutomatico_dl] BINARY(MAX),
+    [GerarDocFiscalAutomatico_dl] BIT,
     PRIMARY KEY ([Id_dl])
 );
 CREATE TABLE [DistribuicaoLucroComposicaoCap] (

@@ -1002,7 +1002,7 @@ Public MustInherit Class _DistribuicaoLucro
         End Property
         Public Shared ReadOnly Property GerarDocFiscalAutomatico_dl As UAUADODB.Parameter
             Get
-                Return UAUADODBUtil.CriaADODBAParameter("@GerarDocFiscalAutomatico_dl", SqlDbType.Binary, 0)
+                Return UAUADODBUtil.CriaADODBAParameter("@GerarDocFiscalAutomatico_dl", SqlDbType.Bit, 0)
             End Get
         End Property
 		
