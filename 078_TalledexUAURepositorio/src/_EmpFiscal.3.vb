@@ -95,10 +95,13 @@ Partial Public MustInherit Class _EmpFiscal
             Else
                 TipoAmbienteReinf_efisc = objEmpFiscalInfo.TipoAmbienteReinf_efisc
             End If
-            ' Copied without a null check. In GetInfoData, TipoContribuinteICMS_efisc is
-            ' null-checked, but here it is not.
+            ' Copied without a null check.
             ContabilizaPagadora_efisc = objEmpFiscalInfo.ContabilizaPagadora_efisc
-            TipoContribuinteICMS_efisc = objEmpFiscalInfo.TipoContribuinteICMS_efisc
+            If objEmpFiscalInfo.IsColumnNull(objEmpFiscalInfo.ColumnNames.TipoContribuinteICMS_efisc) Then
+                MyBase.SetColumnNull(objEmpFiscalInfo.ColumnNames.TipoContribuinteICMS_efisc)
+            Else
+                TipoContribuinteICMS_efisc = objEmpFiscalInfo.TipoContribuinteICMS_efisc
+            End If
             If objEmpFiscalInfo.IsColumnNull(objEmpFiscalInfo.ColumnNames.NumApiEntradaServ_efisc) Then
                 MyBase.SetColumnNull(objEmpFiscalInfo.ColumnNames.NumApiEntradaServ_efisc)
             Else
@@ -339,7 +342,7 @@ Partial Public MustInherit Class _EmpFiscal
             End If
             ' Read without a null check.
             theInfoClass.ContabilizaPagadora_efisc = ContabilizaPagadora_efisc
-            ' Null-checked here, while AddNew copies this column unconditionally.
+            ' Null-checked here, as in AddNew.
             If MyBase.IsColumnNull("TipoContribuinteICMS_efisc") Then
                 MyBase.SetColumnNull("TipoContribuinteICMS_efisc")
             Else
