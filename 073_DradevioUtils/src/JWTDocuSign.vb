@@ -45,7 +45,7 @@ Public Class JWTDocuSign
 
 		Me._DataHoraExpicao = hDataAgora.AddHours(expiraEmHoras)
 		Me._ExpiresIn = DateExtensions.ToUnixTimestamp(hDataAgora) + TOLERANCIA_EM_MILISEGUNDOS \ 1000
-		Me._ExpireDate = DateExtensions.ToUnixTimestamp(Me.DataHoraExpicao) + TOLERANCIA_EM_MILISEGUNDOS
+		Me._ExpireDate = DateExtensions.ToUnixTimestamp(Me.DataHoraExpicao) + TOLERANCIA_EM_MILISEGUNDOS \ 1000
 
 		Me.IdCliente = String.Empty
 		Me.NomeUsuario = String.Empty
