@@ -17628,7 +17628,7 @@ CREATE TABLE [ManifestoEletronico] (
     [CodigoUnidadeMedida_me] VARCHAR(2),
     [PesoTotalCarga_me] NUMERIC(18,4),
     [InfoAdicionaisFisco_me] TEXT,
-    [InfoAdicionaisContribuinte_me] VARCHAR(20),
+    [InfoAdicionaisContribuinte_me] TEXT,
     [XML_me] TEXT,
     [DataCadastro_me] DATETIME,
     [UsrCad_me] VARCHAR(8),

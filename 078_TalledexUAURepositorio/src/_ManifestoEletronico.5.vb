@@ -215,15 +215,15 @@ Partial Public MustInherit Class _ManifestoEletronico
         Public Shared ReadOnly Property InfoAdicionaisFisco_me() As UAUADODB.Parameter
             Get
                 ' Text is given Int32.MaxValue, 2147483647, as its size, the largest count an
-                ' Int32 can express. XML_me and ObsMDFe_me use the same form, so the size never
-                ' limits these three below that figure.
+                ' Int32 can express. InfoAdicionaisContribuinte_me, XML_me and ObsMDFe_me use the same
+                ' form, so the size never limits these four below that figure.
                 InfoAdicionaisFisco_me = UAUADODBUtil.CriaADODBAParameter("@InfoAdicionaisFisco_me", SqlDbType.Text, Int32.MaxValue)
             End Get
         End Property
 
         Public Shared ReadOnly Property InfoAdicionaisContribuinte_me() As UAUADODB.Parameter
             Get
-                InfoAdicionaisContribuinte_me = UAUADODBUtil.CriaADODBAParameter("@InfoAdicionaisContribuinte_me", SqlDbType.VarChar, 20)
+                InfoAdicionaisContribuinte_me = UAUADODBUtil.CriaADODBAParameter("@InfoAdicionaisContribuinte_me", SqlDbType.Text, Int32.MaxValue)
             End Get
         End Property
 
