@@ -956,7 +956,7 @@ Public MustInherit Class _ManifestoEletronicoDocVinculados
         Else 'index comeca com 1, maior que zero
             Rewind()
             Dim offset As Integer = Index - 1
-            For i As Integer = 0 To offset
+            For i As Integer = 1 To offset
                 Me.MoveNext()
             Next
         End If
