@@ -5,7 +5,8 @@
 ' below the one it already holds. A refused service line keeps the invoice refused when a valid line follows it;
 ' dropping an incoming invoice's other obligations keeps its observations; a CT-e event is written with its detail.
 ' Asking only for the SQL that unlinks invoice instalments deletes nothing; the IRPJ/CSLL sum of earlier quarters runs
-' under the Brazilian culture; an NF-e key built from a number with leading zeros keeps 44 digits.
+' under the Brazilian culture; an NF-e key built from a number with leading zeros keeps 44 digits. A manifest's
+' taxpayer note is stored whole.
 Imports System.Xml
 Imports Talledex.UAU.Fiscal
 
@@ -182,5 +183,22 @@ Public Class FiscalTests
         Assert.True(New Validacoes.ValidacoesNotaFiscal().ValidaChaveNFe(mensagem, "52", "2024-01-15", "12345678000195", "55", "1", "0000000123", "1", 77, chave, DesconsideraZeroEsq:=True), mensagem)
         Assert.Equal(44, chave.Length)
         Assert.Equal("000000123", chave.Substring(25, 9))
+    End Sub
+
+    ''' <summary>
+    ''' A manifest's note for the taxpayer (078 ManifestoEletronico, as 066 GerMDFEletronico.GravarDados saves it) is
+    ''' stored whole, not cut at twenty characters.
+    ''' </summary>
+    <Fact>
+    Public Sub ObservacaoDoContribuinteDoManifestoGravadaInteira()
+        Dim observacao As String = "Carga conferida na saida e lacrada pelo motorista"
+        Dim manifesto As New Talledex.UAU.Repositorio.ManifestoEletronico
+        manifesto.AddNew()
+        manifesto.Empresa_me = 24602
+        manifesto.Num_me = 1
+        manifesto.InfoAdicionaisContribuinte_me = observacao
+        manifesto.Save()
+
+        Assert.Equal(observacao, CStr(_banco.Consultar("SELECT InfoAdicionaisContribuinte_me FROM ManifestoEletronico WHERE Empresa_me = 24602")))
     End Sub
 End Class
