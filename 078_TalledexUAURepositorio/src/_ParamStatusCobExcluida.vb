@@ -302,10 +302,10 @@ Public MustInherit Class _ParamStatusCobExcluida
 			Return
 		End If
 
-		' Otherwise the cursor moves Index times from the rewound position. With 5 rows,
-		' Item(2) does two MoveNext calls.
+		' Otherwise the cursor moves Index - 1 times from the rewound position. With 5 rows,
+		' Item(2) does one MoveNext call.
 		Me.Rewind()
-		For i As Integer = 0 To Index - 1
+		For i As Integer = 0 To Index - 2
 			Me.MoveNext()
 		Next
 	End Sub
