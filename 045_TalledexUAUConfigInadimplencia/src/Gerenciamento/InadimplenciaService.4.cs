@@ -155,20 +155,20 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                     if (!string.IsNullOrEmpty(regrasDTO.De) && string.IsNullOrEmpty(regrasDTO.Ate))
                                     {
                                         double.TryParse(regrasDTO.De, out valorInicial);
-                                        // Here the count starts from the extended due date instead
-                                        // of the original one.
-                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= valorInicial).ToList();
+                                        // Here the count starts from the extended due date, or
+                                        // from the original one when there is none.
+                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= valorInicial).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regrasDTO.De) && !string.IsNullOrEmpty(regrasDTO.Ate))
                                     {
                                         double.TryParse(regrasDTO.Ate, out valorFinal);
-                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= valorFinal).ToList();
+                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= valorFinal).ToList();
                                     }
                                     else
                                     {
                                         double.TryParse(regrasDTO.De, out valorInicial);
                                         double.TryParse(regrasDTO.Ate, out valorFinal);
-                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= valorInicial && (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= valorFinal).ToList();
+                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= valorInicial && (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= valorFinal).ToList();
                                     }
                                 }
                             }
