@@ -43,10 +43,12 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                 {
                     if (filtro.MaiorAtrasoNaNDiasFim == 0)
                         parcelasEmAtraso = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
-                                            .Select(g => g.OrderByDescending(p => p.Valor_Prc).Where(p => (DateTime.Now.Date - p.Data_Prc.Date).TotalDays >= filtro.MaiorAtrasoNaNDiasInicio).FirstOrDefault()).ToList();
+                                            .Select(g => g.OrderBy(p => p.Data_Prc.Date).ThenByDescending(p => p.Valor_Prc).FirstOrDefault())
+                                            .Where(p => (DateTime.Now.Date - p.Data_Prc.Date).TotalDays >= filtro.MaiorAtrasoNaNDiasInicio).ToList();
                     else
                         parcelasEmAtraso = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
-                                            .Select(g => g.OrderByDescending(p => p.Valor_Prc).Where(p => (DateTime.Now.Date - p.Data_Prc.Date).TotalDays >= filtro.MaiorAtrasoNaNDiasInicio && (DateTime.Now.Date - p.Data_Prc.Date).TotalDays <= filtro.MaiorAtrasoNaNDiasFim).FirstOrDefault()).ToList();
+                                            .Select(g => g.OrderBy(p => p.Data_Prc.Date).ThenByDescending(p => p.Valor_Prc).FirstOrDefault())
+                                            .Where(p => (DateTime.Now.Date - p.Data_Prc.Date).TotalDays >= filtro.MaiorAtrasoNaNDiasInicio && (DateTime.Now.Date - p.Data_Prc.Date).TotalDays <= filtro.MaiorAtrasoNaNDiasFim).ToList();
                 }
                 else if (filtro.QtdeParcelasAtrasadas > 0)
                 {
