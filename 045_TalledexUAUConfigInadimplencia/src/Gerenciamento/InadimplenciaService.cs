@@ -104,7 +104,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                     #region Temporariamente, até sabermos que enviar recorrente
                     // With no rule, the company/work list comes straight from the filter. With a
                     // rule, it comes from the rule's JSON configuration.
-                    if (filtro.Regra == null)
+                    if (filtro.Regra == null || filtro.Regra.Id_rin == 0)
                     {
                         participaParam = filtro.EmpresaObra;
                     }
@@ -237,7 +237,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                     var dto = FabricaServicos.CriarInstanciaObjeto<IParcelaEmAtrasoDTO>();
                     var participaParam = String.Empty;
                     #region Temporariamente, até sabermos que enviar recorrente
-                    if (filtro.Regra == null)
+                    if (filtro.Regra == null || filtro.Regra.Id_rin == 0)
                     {
                         participaParam = filtro.EmpresaObra;
                     }
