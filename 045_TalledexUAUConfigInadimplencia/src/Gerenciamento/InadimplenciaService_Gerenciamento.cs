@@ -86,21 +86,20 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 // bounds.
                                 if (!string.IsNullOrEmpty(regraEntity.De) && string.IsNullOrEmpty(regraEntity.Ate))
                                 {
-                                    // The instalments are grouped by customer, and FirstOrDefault
-                                    // takes only the first group that meets the count. Every other
-                                    // customer's instalments are therefore removed by the join
-                                    // below. For example, with De = 3, if customer A has 4
-                                    // instalments and customer B has 5, only A's instalments (if
-                                    // A's group comes first) survive.
-                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => p.Cliente_CVen).Where(p => p.Count() >= int.Parse(regraEntity.De)).FirstOrDefault().ToList();
+                                    // The instalments are grouped by customer, and every group
+                                    // that meets the count is kept. Customers below the count are
+                                    // removed by the join below. For example, with De = 3, if
+                                    // customer A has 4 instalments and customer B has 2, only A's
+                                    // instalments survive.
+                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => p.Cliente_CVen).Where(p => p.Count() >= int.Parse(regraEntity.De)).SelectMany(p => p).ToList();
                                 }
                                 else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                 {
-                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => p.Cliente_CVen).Where(p => p.Count() <= int.Parse(regraEntity.Ate)).FirstOrDefault().ToList();
+                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => p.Cliente_CVen).Where(p => p.Count() <= int.Parse(regraEntity.Ate)).SelectMany(p => p).ToList();
                                 }
                                 else
                                 {
-                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => p.Cliente_CVen).Where(p => p.Count() >= int.Parse(regraEntity.De) && p.Count() <= int.Parse(regraEntity.Ate)).FirstOrDefault().ToList();
+                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => p.Cliente_CVen).Where(p => p.Count() >= int.Parse(regraEntity.De) && p.Count() <= int.Parse(regraEntity.Ate)).SelectMany(p => p).ToList();
                                 }
 
                                 // After the count filter, the Codigo_Referencia of Titulo or
@@ -134,17 +133,17 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 if (!string.IsNullOrEmpty(regraEntity.De) && string.IsNullOrEmpty(regraEntity.Ate))
                                 {
                                     // Same pattern as the customer count, but the grouping is per
-                                    // sale, keyed by Empresa_prc, Obra_Prc and NumVend_prc. Only
-                                    // the first qualifying sale is kept.
-                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc }).Where(p => p.Count() >= int.Parse(regraEntity.De)).FirstOrDefault().ToList();
+                                    // sale, keyed by Empresa_prc, Obra_Prc and NumVend_prc. Every
+                                    // qualifying sale is kept.
+                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc }).Where(p => p.Count() >= int.Parse(regraEntity.De)).SelectMany(p => p).ToList();
                                 }
                                 else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                 {
-                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc }).Where(p => p.Count() <= int.Parse(regraEntity.Ate)).FirstOrDefault().ToList();
+                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc }).Where(p => p.Count() <= int.Parse(regraEntity.Ate)).SelectMany(p => p).ToList();
                                 }
                                 else
                                 {
-                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc }).Where(p => p.Count() >= int.Parse(regraEntity.De) && p.Count() <= int.Parse(regraEntity.Ate)).FirstOrDefault().ToList();
+                                    parcelasFiltradasRegra = parcelasEmAtraso.GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc }).Where(p => p.Count() >= int.Parse(regraEntity.De) && p.Count() <= int.Parse(regraEntity.Ate)).SelectMany(p => p).ToList();
                                 }
 
                                 parcelasEmAtraso = parcelasEmAtraso.Join(parcelasFiltradasRegra,
@@ -350,27 +349,24 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 {
                                     if (!string.IsNullOrEmpty(regraEntity.De) && string.IsNullOrEmpty(regraEntity.Ate))
                                     {
-                                        // For Intermediacao, FirstOrDefault is applied to the
-                                        // groups rather than inside them. The result is every
-                                        // instalment in range of the customer whose group comes
-                                        // first, ordered by DataPror_Prc, not one instalment per
-                                        // customer.
+                                        // For Intermediacao, the instalment with the earliest
+                                        // DataPror_Prc in range is kept, one per customer.
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De))
                                                             .OrderBy(s => s.DataPror_Prc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate))
                                                             .OrderBy(s => s.DataPror_Prc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De)
                                                                  && (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate))
                                                             .OrderBy(s => s.DataPror_Prc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                 }
 
@@ -384,9 +380,8 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 break;
 
                             // Amount-range rule grouped by customer after a descending sort on
-                            // amount. The Titulo branch with both bounds keeps the largest
-                            // instalment per customer. The other branches take the whole first
-                            // customer group, with all of its instalments in range.
+                            // amount. Every branch keeps the largest instalment in range per
+                            // customer.
                             case (byte)ERegraFiltroBase.MaiorTituloVenda:
                                 parcelasFiltradas = new List<IParcelaEmAtrasoDTO>();
                                 if (regraEntity.Codigo_Referencia == (int)ECodigoReferenciaMov.Titulo)
@@ -395,13 +390,13 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => p.Valor_Prc >= double.Parse(regraEntity.De))
                                                             .OrderByDescending(s => s.Valor_Prc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => p.Valor_Prc <= double.Parse(regraEntity.Ate))
                                                             .OrderByDescending(s => s.Valor_Prc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else
                                     {
@@ -417,20 +412,20 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => p.ValParcela_crc >= double.Parse(regraEntity.De))
                                                             .OrderByDescending(s => s.ValParcela_crc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => p.ValParcela_crc <= double.Parse(regraEntity.Ate))
                                                             .OrderByDescending(s => s.ValParcela_crc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else
                                     {
                                         parcelasFiltradas = parcelasEmAtraso.Where(p => p.ValParcela_crc >= double.Parse(regraEntity.De)
                                                                  && p.ValParcela_crc <= double.Parse(regraEntity.Ate))
                                                             .OrderByDescending(s => s.ValParcela_crc).GroupBy(p => p.Cliente_CVen)
-                                                            .FirstOrDefault().ToList();
+                                                            .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                 }
 
