@@ -633,17 +633,23 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
                             return result;
                         }
 
+                        // The rule row is deleted in the same unit of work as the configuration,
+                        // so both are committed together or neither is.
+                        var regraInadimplencia = regrasInadimplenciaService.ConsultarRegraInadimplencia(value.Id_rin);
+                        if (regraInadimplencia != null && !regrasInadimplenciaService.DeleteRegrasInadimplencia(regraInadimplencia))
+                        {
+                            result.AddResultValid(false);
+                            result.Status = StatusReturn.BadRequest;
+                            result.AddMessage("Não foi possível excluir registro da tabela de regras de inadimplência", StatusPendencia.ErroDeSistema);
+                            unitOfWork.Abort();
+                            return result;
+                        }
+
                         unitOfWork.Commit();
 
                         result.AddResultValid(resultTable);
                         result.Status = StatusReturn.Ok;
                         result.AddMessage("Registro deletado com sucesso!", StatusPendencia.ErroDeSistema);
-
-                        // The rule row is deleted only after the configuration delete has been
-                        // committed, and it runs in its own unit of work. Its result is not added
-                        // to the one returned here, so the caller sees the configuration outcome
-                        // only.
-                        DeleteRegras(value);
                     }
 
                     return result;
