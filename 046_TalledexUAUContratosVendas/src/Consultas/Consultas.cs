@@ -99,7 +99,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
             // that.
             if (blnOcultaParcela == true)
             {
-                strLeftJoin = " LEFT JOIN ParametroCobranca _" + Environment.NewLine +
+                strLeftJoin = " LEFT JOIN ParametroCobranca " + Environment.NewLine +
                               "                             ON  ParametroCobranca.Empresa_pcb = Recebidas.Empresa_rec " + Environment.NewLine +
                               "                             AND ParametroCobranca.Num_pcb = Recebidas.NumPcb_rec" + Environment.NewLine +
                               "                         LEFT JOIN BancoContaUsuarios " + Environment.NewLine +
@@ -265,10 +265,10 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                 }
                 // The period applies only when both dates are given. With one date missing, no
                 // date filter is added.
-                if (string.IsNullOrEmpty(dataInicial.Trim()) == false &&
-                    string.IsNullOrEmpty(dataFinal.Trim()) == false)
+                if (string.IsNullOrEmpty((dataInicial ?? "").Trim()) == false &&
+                    string.IsNullOrEmpty((dataFinal ?? "").Trim()) == false)
                 {
-                    strSQL = strSQL + "      AND (Recebidas.Data_Rec BETWEEN " + dataInicial + " AND " + dataFinal + ") ";
+                    strWhere = strWhere + (strWhere.Length > 0 ? "      AND " : "") + "(Recebidas.Data_Rec BETWEEN " + dataInicial + " AND " + dataFinal + ") ";
                 }
                 if (bytConsulta == 0 || bytConsulta == 4)
                 {
