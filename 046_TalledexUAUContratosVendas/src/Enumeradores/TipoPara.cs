@@ -18,10 +18,9 @@ namespace Talledex.UAU.ContratosVendas.Enumeradores
         [EnumValue("5", "5 - Intermediária sem correção")]
         IntermediariaSemCorrecao = 5,
         /// <summary>
-        /// This member has value 1, the same as Sinal, so converting 1 back to TipoPara cannot tell
-        /// the two apart, and the value no longer matches its attribute code "6".
+        /// This member has value 6, distinct from Sinal, and matches its attribute code "6".
         /// </summary>
         [EnumValue("6", "6 - Chaves sem correção")]
-        ChavesSemCorrecao = 1
+        ChavesSemCorrecao = 6
     }
 }
