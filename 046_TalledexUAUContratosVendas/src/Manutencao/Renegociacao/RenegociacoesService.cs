@@ -266,7 +266,10 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
                 // Only a connection opened here is released. A shared unit of work is left with
                 // the caller.
                 if (novaConexao)
+                {
+                    _unitOfWork?.Dispose();
                     _unitOfWork = null;
+                }
             }
         }
 
@@ -301,7 +304,7 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
                         // The kind is added only when its bit is not already set, so running this
                         // twice never adds the same value twice. A null field counts as 0.
                         if ((!data[item].Anexos_Prc.HasValue ? 0 : data[item].Anexos_Prc.Value & (byte)eTipoAnexo.Arquivos) != (byte)eTipoAnexo.Arquivos)
-                            data[item].Anexos_Prc = (byte?)((int?)data[item].Anexos_Prc + (byte)eTipoAnexo.Arquivos);
+                            data[item].Anexos_Prc = (byte?)((data[item].Anexos_Prc ?? 0) + (byte)eTipoAnexo.Arquivos);
 
                     }
                     else if (tipoAtualizacao == eTipoAtualizacaoAnexo.Remove)
@@ -317,7 +320,7 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
                     if (tipoAtualizacao == eTipoAtualizacaoAnexo.Adiciona)
                     {
                         if ((!data[item].Anexos_Prc.HasValue ? 0 : data[item].Anexos_Prc.Value & (byte)eTipoAnexo.Ocorrencia) != (byte)eTipoAnexo.Ocorrencia)
-                            data[item].Anexos_Prc = (byte?)((int?)data[item].Anexos_Prc + (byte)eTipoAnexo.Ocorrencia);
+                            data[item].Anexos_Prc = (byte?)((data[item].Anexos_Prc ?? 0) + (byte)eTipoAnexo.Ocorrencia);
 
                     }
                     else if (tipoAtualizacao == eTipoAtualizacaoAnexo.Remove)
@@ -346,7 +349,10 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
             finally
             {
                 if (novaConexao)
+                {
+                    _unitOfWork?.Dispose();
                     _unitOfWork = null;
+                }
             }
         }
 
@@ -402,7 +408,10 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
             finally
             {
                 if (novaConexao)
+                {
+                    _unitOfWork?.Dispose();
                     _unitOfWork = null;
+                }
             }
         }
 
