@@ -24,8 +24,8 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
             {
                 var service = uow.NewService<ICessaoRecebiveisGrupoCobrancaService>();
                 // The service call and Commit share one transaction. Any exception rolls it back
-                // and is swallowed, so the caller only sees false and the cause of the failure is
-                // lost. Inserir, Excluir and ExcluirObras follow the same pattern.
+                // and is rethrown, so the caller receives the cause of the failure. Inserir,
+                // Excluir and ExcluirObras follow the same pattern.
                 try
                 {
                     uow.Begin();
@@ -36,7 +36,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
                 catch (Exception)
                 {
                     uow.Abort();
-                    return false;
+                    throw;
                 }
             }
         }
@@ -56,7 +56,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
                 catch (Exception)
                 {
                     uow.Abort();
-                    return false;
+                    throw;
                 }
             }
         }
@@ -76,7 +76,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
                 catch (Exception)
                 {
                     uow.Abort();
-                    return false;
+                    throw;
                 }
             }
         }
@@ -495,7 +495,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
                 catch (Exception)
                 {
                     uow.Abort();
-                    return false;
+                    throw;
                 }
             }
         }
