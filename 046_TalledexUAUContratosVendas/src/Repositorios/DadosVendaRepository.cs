@@ -37,10 +37,10 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
         item.Contrato_VRec         = vendasRecebidas.Contrato_VRec;
         item.CorrecaoAtr_VRec      = vendasRecebidas.CorrecaoAtr_VRec;
         item.Data_VRec             = vendasRecebidas.Data_VRec;
-        if (item.DataCancel_Vrec != null)
+        if (!vendasRecebidas.IsColumnNull(vendasRecebidas.ColumnNamesCOM().DataCancel_Vrec))
           item.DataCancel_Vrec = vendasRecebidas.DataCancel_Vrec;
 
-        if (item.DataCessao_Vrec != null)
+        if (!vendasRecebidas.IsColumnNull(vendasRecebidas.ColumnNamesCOM().DataCessao_Vrec))
           item.DataCessao_Vrec = vendasRecebidas.DataCessao_Vrec;
 
         item.nome_pes              = vendasRecebidas.DefaultView.Fields["NomeCliente"].Value.ToString();
