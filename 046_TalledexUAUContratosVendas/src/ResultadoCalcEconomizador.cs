@@ -151,6 +151,8 @@ namespace Talledex.UAU.ContratosVendas
                 IntPtr valuePtrClientSecret = Marshal.SecureStringToBSTR(client_secret);
 
                 authInfo = Convert.ToBase64String(enc.GetBytes(Marshal.PtrToStringUni(valuePtrClient) + ":" + Marshal.PtrToStringUni(valuePtrClientSecret)));
+                Marshal.ZeroFreeBSTR(valuePtrClient);
+                Marshal.ZeroFreeBSTR(valuePtrClientSecret);
 
                 apiMetodoRota = new ApiMethodRoute(TipoMetodo.POST, TipoContent.JSON, this.Url_Autenticacao); 
             }          
@@ -185,9 +187,11 @@ namespace Talledex.UAU.ContratosVendas
 
         public bool EnviarDadosEconomizadorBTG(IEnvioDadosBTG dados)
         {
-            // The result is ignored, so a failed token request still leads to the post below; if
-            // no token was ever obtained, building the Authorization header throws.
-            ObterTokenAcesso();
+            // A failed token request returns false before the post below is attempted.
+            if (!ObterTokenAcesso())
+            {
+                return false;
+            }
 
             if (isSandbox)
             {
