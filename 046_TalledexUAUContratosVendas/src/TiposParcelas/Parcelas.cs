@@ -211,11 +211,6 @@ namespace Talledex.UAU.ContratosVendas.TiposParcelas
                 parcelas.SetColumnNull("CategMovFin_par");
             }
             //verifica se o digitado é uma string vazia, troca o valor de null para dbnull 
-            if (String.IsNullOrEmpty(parcelas.CategMovFin_par))
-            {
-                parcelas.SetColumnNull("TipoSerie_par");
-            }
-            //verifica se o digitado é uma string vazia, troca o valor de null para dbnull 
             if (String.IsNullOrEmpty(parcelas.Cap_par))
             {
                 parcelas.SetColumnNull("Cap_par");
