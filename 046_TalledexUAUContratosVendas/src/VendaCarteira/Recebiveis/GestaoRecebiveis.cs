@@ -26,9 +26,9 @@ namespace Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis
         public void GerarPlanilhaModelo(string caminhoArquivo)
         {
             FileInfo newFile = new FileInfo(caminhoArquivo);
-            // If the file already exists, ExcelPackage opens it. Adding a second sheet named
-            // "[PLANILHA]" then fails because the name is already taken.
-            using (var package = new ExcelPackage(newFile))
+            // The package starts empty, so a file already at the path is replaced when it is
+            // saved.
+            using (var package = new ExcelPackage())
             {
                 var worksheet = package.Workbook.Worksheets.Add("[PLANILHA]");
 
@@ -83,7 +83,7 @@ namespace Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis
         {
 
             FileInfo newFile = new FileInfo(caminhoArquivo);
-            using (var package = new ExcelPackage(newFile))
+            using (var package = new ExcelPackage())
             {
                 var worksheet = package.Workbook.Worksheets.Add("[PLANILHA]");
 
@@ -132,7 +132,7 @@ namespace Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis
                     var numUltimaColuna = 6;
                     var numPrimeiraColuna = 2;
 
-                    var numUltimaLinha = planilha.Dimension
+                    var numUltimaLinha = planilha.Dimension == null ? 0 : planilha.Dimension
                         .End.LastRowUsed(planilha, numPrimeiraLinha, numUltimaColuna);
 
                     // Row 1 is the header, so a sheet with any data must report a last used row of
@@ -251,17 +251,21 @@ namespace Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis
                 if (rngConteudoTabela.Any(c => c.Value != null))
                 {
                     // Every field depends on column A. When A is empty, all six values fall back
-                    // to 0 or "", and the check below rejects the row. Convert.ToInt32 throws on
-                    // text that is not numeric, so a bad cell aborts the whole import instead of
-                    // producing a warning.
-                    int empresa = rngConteudoTabela[$"A{linha}"].Value != null ? Convert.ToInt32(rngConteudoTabela[$"A{linha}"].Value) : 0;
+                    // to 0 or "", and the check below rejects the row. Text that is not numeric
+                    // in a numeric column sets the message and stops the loop.
+                    int empresa = rngConteudoTabela[$"A{linha}"].Value != null ? ConverteInteiro(rngConteudoTabela[$"A{linha}"].Value, linha, ref mensagem) : 0;
                     // Obra is trimmed and upper-cased here. The later existence check also ignores
                     // case, so "ab1" and "AB1" count as the same obra.
                     string obra = rngConteudoTabela[$"A{linha}"].Value != null ? rngConteudoTabela[$"B{linha}"].Text.Trim().ToUpper() : "";
-                    int nVenda = rngConteudoTabela[$"A{linha}"].Value != null ? Convert.ToInt32(rngConteudoTabela[$"C{linha}"].Value) : 0;
+                    int nVenda = rngConteudoTabela[$"A{linha}"].Value != null ? ConverteInteiro(rngConteudoTabela[$"C{linha}"].Value, linha, ref mensagem) : 0;
                     string tipo = rngConteudoTabela[$"A{linha}"].Value != null ? rngConteudoTabela[$"D{linha}"].Text.Trim() : "";
-                    int nParcela = rngConteudoTabela[$"A{linha}"].Value != null ? Convert.ToInt32(rngConteudoTabela[$"E{linha}"].Value) : 0;
-                    int nParcelaGeral = rngConteudoTabela[$"A{linha}"].Value != null ? Convert.ToInt32(rngConteudoTabela[$"F{linha}"].Value) : 0;
+                    int nParcela = rngConteudoTabela[$"A{linha}"].Value != null ? ConverteInteiro(rngConteudoTabela[$"E{linha}"].Value, linha, ref mensagem) : 0;
+                    int nParcelaGeral = rngConteudoTabela[$"A{linha}"].Value != null ? ConverteInteiro(rngConteudoTabela[$"F{linha}"].Value, linha, ref mensagem) : 0;
+
+                    if (!string.IsNullOrEmpty(mensagem))
+                    {
+                        break;
+                    }
 
                     if (empresa > 0 && !string.IsNullOrEmpty(obra))
                     {
@@ -287,6 +291,19 @@ namespace Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis
                 }
             }
             return listaObraImportacao;
+        }
+
+        private static int ConverteInteiro(object valor, int linha, ref string mensagem)
+        {
+            try
+            {
+                return Convert.ToInt32(valor);
+            }
+            catch (Exception ex) when (ex is FormatException || ex is InvalidCastException || ex is OverflowException)
+            {
+                mensagem = $" - Valor numérico inválido na linha {linha}. Por favor, verifique a planilha.";
+                return 0;
+            }
         }
     }
 }
