@@ -565,7 +565,7 @@ namespace Talledex.UAU.ContratosVendas.VendasCustas
                 executar.ExecutaQuery(script);
 
 
-                ContratosVendaCompProxy.AlterarStatusVendaNormal(empresa, obra, venda, bytStatusVenda, false);
+                script = ContratosVendaCompProxy.AlterarStatusVendaNormal(empresa, obra, venda, bytStatusVenda, false);
                 executar.ExecutaQuery(script);
 
             }
@@ -781,6 +781,10 @@ namespace Talledex.UAU.ContratosVendas.VendasCustas
                         if (intMeses > 0)
                         {
                             intMeses = intMeses + 1;
+                        }
+                        else
+                        {
+                            intMeses = 0;
                         }
                     }
                 }
