@@ -90,7 +90,7 @@ namespace Talledex.UAU.Criptografia.DES
             }
             catch (Exception ex)
             {
-                return ex.Message;
+                throw;
             }
         }
 
@@ -115,7 +115,7 @@ namespace Talledex.UAU.Criptografia.DES
             }
             catch (Exception ex)
             {
-                return "Erro: " + ex.Message;
+                throw;
             }
         }
 
