@@ -37,9 +37,9 @@ namespace Talledex.UAU.IntegracaoHCMConfig.IntegracaoContabilHCM
                 }
                 catch (Exception)
                 {
-                    // Failures are aborted and swallowed. The caller gets no signal that nothing
-                    // was saved.
+                    // Failures are aborted and rethrown to the caller.
                     uow.Abort();
+                    throw;
                 }
             }
         }
@@ -52,14 +52,14 @@ namespace Talledex.UAU.IntegracaoHCMConfig.IntegracaoContabilHCM
                 try
                 {
                     uow.Begin();
-                    // As in Atualize, any error rolls back silently and the caller receives no
-                    // indication of it.
+                    // As in Atualize, any error rolls back and is rethrown to the caller.
                     provider.Excluir(codItem);
                     uow.Commit();
                 }
                 catch (Exception)
                 {
                     uow.Abort();
+                    throw;
                 }
             }
         }
