@@ -50,7 +50,7 @@ namespace Talledex.UAU.IntegracaoHCMConfig.IntegracaoEmpresaFilialHCM
 
         /// <summary>
         /// itemId is passed so the service can exclude the record being edited from the duplicate
-        /// check. Errors are reported as false, meaning "does not exist".
+        /// check. Errors are reported as true, so a save does not go ahead unchecked.
         /// </summary>
         public bool ExisteItem(int empresa, int filial, int? itemId = null)
         {
@@ -63,9 +63,9 @@ namespace Talledex.UAU.IntegracaoHCMConfig.IntegracaoEmpresaFilialHCM
                 }
                 catch (Exception)
                 {
-                    // A failed query reads as "no duplicate", so a save may go ahead when the
-                    // check itself did not run.
-                    return false;
+                    // A failed query reads as "duplicate exists", so a save does not go ahead when
+                    // the check itself did not run.
+                    return true;
                 }
             }
         }
@@ -95,13 +95,13 @@ namespace Talledex.UAU.IntegracaoHCMConfig.IntegracaoEmpresaFilialHCM
                 var provider = uow.NewService<IIntegracaoEmpresaFilialHCMService>();
                 try
                 {
-                    // Errors are reported as false, which is indistinguishable from "no pending
-                    // items".
+                    // Errors are reported as true, so a failing query is treated as having pending
+                    // items.
                     return provider.VerificaExistePendenciasDoItem(num_iefh);
                 }
                 catch (Exception)
                 {
-                    return false;
+                    return true;
                 }
             }
         }
