@@ -71,14 +71,22 @@ namespace Talledex.UAU.IntegracaoHCMConfig.WebserviceHCM
             {
                 var criptografia = FabricaServicos.CriarInstanciaObjeto<IUAUCriptografia>();
                 var provider = uow.NewService<IIntegracaoWebserviceHCMService>();
-                // Encryption overwrites the caller's object before saving. After this call,
-                // SenhaHCM_iwh on the passed instance holds ciphertext, not the typed password.
-                instancia.SenhaHCM_iwh = criptografia.AlgorithmAes.Encriptografar(instancia.SenhaHCM_iwh);
-                uow.Begin();
-                // SalvarNovo inserts a new record. Atualizar uses Salvar on the existing record
-                // instead.
-                provider.SalvarNovo(instancia);
-                uow.Commit();
+                // The caller's instance gets its plain-text password back after saving, so saving
+                // the same object again encrypts the value only once.
+                var senha = instancia.SenhaHCM_iwh;
+                instancia.SenhaHCM_iwh = criptografia.AlgorithmAes.Encriptografar(senha);
+                try
+                {
+                    uow.Begin();
+                    // SalvarNovo inserts a new record. Atualizar uses Salvar on the existing record
+                    // instead.
+                    provider.SalvarNovo(instancia);
+                    uow.Commit();
+                }
+                finally
+                {
+                    instancia.SenhaHCM_iwh = senha;
+                }
             }
         }
 
@@ -88,12 +96,20 @@ namespace Talledex.UAU.IntegracaoHCMConfig.WebserviceHCM
             {
                 var criptografia = FabricaServicos.CriarInstanciaObjeto<IUAUCriptografia>();
                 var provider = uow.NewService<IIntegracaoWebserviceHCMService>();
-                // As in Salvar, the caller's instance is left holding the encrypted password.
-                // Calling this twice on the same object would encrypt the value twice.
-                instancia.SenhaHCM_iwh = criptografia.AlgorithmAes.Encriptografar(instancia.SenhaHCM_iwh);
-                uow.Begin();
-                provider.Salvar(instancia);
-                uow.Commit();
+                // As in Salvar, the caller's instance gets its plain-text password back after
+                // saving, so calling this again on the same object encrypts the value only once.
+                var senha = instancia.SenhaHCM_iwh;
+                instancia.SenhaHCM_iwh = criptografia.AlgorithmAes.Encriptografar(senha);
+                try
+                {
+                    uow.Begin();
+                    provider.Salvar(instancia);
+                    uow.Commit();
+                }
+                finally
+                {
+                    instancia.SenhaHCM_iwh = senha;
+                }
             }
         }
     }
