@@ -79,8 +79,9 @@ namespace Talledex.UAU.Dal.GestaoNegativacao.Services.SqlServer
             StringBuilder sql = new StringBuilder();
             sql.AppendLine("SELECT codigo_emp, desc_emp, cod_obr AS obra_emp, descr_obr");
             sql.AppendLine("FROM Empresas");
-            sql.AppendLine("INNER JOIN (SELECT DISTINCT usr_uo, emp_uo FROM ObrUsr) AS Tab");
+            sql.AppendLine("INNER JOIN (SELECT DISTINCT usr_uo, emp_uo, obr_uo FROM ObrUsr) AS Tab");
             sql.AppendLine("ON Tab.emp_uo = Empresas.codigo_emp");
+            sql.AppendLine("INNER JOIN Obras ON Obras.Empresa_obr = Tab.emp_uo AND Obras.cod_obr = Tab.obr_uo");
             sql.AppendLine("WHERE  Tab.usr_uo = @usuarioLogado");
             sql.AppendLine("AND Empresas.codigo_emp > 0");
             sql.AppendLine("ORDER BY Empresas.codigo_emp");
@@ -905,9 +906,8 @@ namespace Talledex.UAU.Dal.GestaoNegativacao.Services.SqlServer
                 sql.AppendLine("Num_spc, Empresa_spc, Obra_spc, NumVen_spc, TipoPar_spc, NumParc_spc, NumParcGer_spc, ValParc_spc, CodPes_spc, UsrCad_spc, DataCad_spc,");
                 sql.AppendLine("Status_spc, UsrBaixa_Spc, DataBaixa_spc, DataVenc_spc, EnviadoPara_spc, NovoIdContrato_spc, RastreioEnvio_spc,");
                 sql.AppendLine("ISNULL(Controle.Id_cspc, 0) AS Id_cspc,");
-                // The CASE tests the raw Id_cspc, which is null rather than 0 when no pool row
-                // exists, so this branch does not produce -1 and the status stays null.
-                sql.AppendLine("CASE Id_cspc");
+                // The CASE treats a missing pool row (null Id_cspc) as 0, so the status becomes -1.
+                sql.AppendLine("CASE ISNULL(Controle.Id_cspc, 0)");
                 sql.AppendLine("WHEN 0");
                 sql.AppendLine("THEN -1");
                 sql.AppendLine("ELSE Status_cspc");
@@ -1167,9 +1167,9 @@ namespace Talledex.UAU.Dal.GestaoNegativacao.Services.SqlServer
 
         public ISPCSerasa ConsultarQuantidadeParcelasEnviadas(long id)
         {
-            // The rule id is matched as text inside the tracking JSON, so id 1 also matches 10, 12
-            // and so on. Only the first Num_spc found is returned, not a count.
-            return base.UAUConnection.QueryFirstOrDefault<SPCSerasa>($"SELECT Num_spc FROM SPCSerasa where RastreioEnvio_spc LIKE '%\"IdRegra\":{id}%'",null, base.UAUTransaction);
+            // The rule id is matched as text inside the tracking JSON, followed by a non-digit, so
+            // id 1 does not match 10, 12 and so on. Only the first Num_spc found is returned, not a count.
+            return base.UAUConnection.QueryFirstOrDefault<SPCSerasa>($"SELECT Num_spc FROM SPCSerasa where RastreioEnvio_spc LIKE '%\"IdRegra\":{id}[^0-9]%'",null, base.UAUTransaction);
         }
 
         #region Funções uteis
@@ -1298,9 +1298,9 @@ namespace Talledex.UAU.Dal.GestaoNegativacao.Services.SqlServer
             sql.AppendLine("           FROM ContasReceber WITH(NOLOCK) ");
             sql.AppendLine("           UNION");
             sql.AppendLine("           SELECT Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, NumParcGer_Rec, Tipo_Rec, 1 ");
-            // Unlike the other queries, this adds Valor_Rec and ValorConf_Rec. If either is null,
-            // ValorRecebido becomes null.
-            sql.AppendLine("                , (Valor_Rec + ValorConf_Rec) AS ValorRecebido ");
+            // As in the other queries, ValorRecebido uses ValorConf_Rec when it is non-zero and
+            // otherwise Valor_Rec.
+            sql.AppendLine("                , CASE ISNULL(ValorConf_Rec, 0) WHEN 0 THEN ISNULL(Valor_Rec, 0) ELSE ISNULL(ValorConf_Rec, 0) END AS ValorRecebido ");
             sql.AppendLine("                , PorcentVl_Rec, EParte_Rec, Data_Rec");
             sql.AppendLine("           FROM Recebidas WITH(NOLOCK)");
             sql.AppendLine("          ) AS ReceberRecebida");
