@@ -54,10 +54,10 @@ namespace Talledex.UAU.ArquivosLayout.GestaoDebFinanc
                     // any other type Campos stays unset.
                     if (tipoEstrutura == (short)eTipoEstrutura.GestaoDebFinanc)
                     {
-                        // Null or empty Valor_cfga makes campos null and the following Select
-                        // throws; malformed JSON throws from the deserializer.
-                        var campos = JsonConvert.DeserializeObject<List<CamposGestaoDebFinancDTO>>(c.Valor_cfga);
-                        itemConsulta.Campos = campos.Select(cfg =>
+                        // Null or empty Valor_cfga yields an empty field list; malformed JSON
+                        // throws from the deserializer.
+                        var campos = string.IsNullOrEmpty(c.Valor_cfga) ? null : JsonConvert.DeserializeObject<List<CamposGestaoDebFinancDTO>>(c.Valor_cfga);
+                        itemConsulta.Campos = (campos ?? new List<CamposGestaoDebFinancDTO>()).Select(cfg =>
                         {
                             var camposReturn = FabricaServicos.CriarInstanciaObjeto<ICamposGestaoDebFinancDTO>();
                                 camposReturn.CampoUau = cfg.CampoUau;
@@ -100,8 +100,8 @@ namespace Talledex.UAU.ArquivosLayout.GestaoDebFinanc
                     // Banco is fixed at 104 regardless of value.Banco.
                     inserirConfiguracao.Banco_cfga = 104;
 
-                    // With null Campos, Valor_cfga is left unset and a later query of this row
-                    // fails on deserialization.
+                    // With null Campos, Valor_cfga is left unset and ConsultarConfiguracoes lists
+                    // this row with an empty field list.
                     if (value.Campos != null)
                     {
                         // Campos must be a List<ICamposGestaoDebFinancDTO>; any other type casts
