@@ -82,12 +82,12 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
             // included. For example, 2024-03-10 14:00 becomes 2024-03-10 23:59:59.999.
             dataFim = dataFim.Date.AddDays(1).AddMilliseconds(-1);
 
-            // The start bound is sent as a date-only string in MM/dd/yyyy form, so the time of
+            // The start bound is sent as the date part only, so the time of
             // dataInicio is dropped. The comparison is a strict ">".
-            AddCriteria("WHERE", "DataInicio_hih", dataInicio.ToString("MM/dd/yyyy"), ">");
+            AddCriteria("WHERE", "DataInicio_hih", dataInicio.Date, ">");
             // A separate parameter name is used because the default name, the field name, is
             // already taken by the start-date criterion.
-            AddCriteria("AND", "DataInicio_hih", dataFim.ToString("MM/dd/yyyy HH:mm:ss"), "<", "dtFim");
+            AddCriteria("AND", "DataInicio_hih", dataFim, "<", "dtFim");
 
             if (empresa != null)
             {
