@@ -20,8 +20,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
 
         /// <summary>
         /// Returns the grouping fields of every configuration of the company whose period contains
-        /// dataLanc; a row with NULL DtFim_ich never matches BETWEEN, so open-ended periods are
-        /// left out here.
+        /// dataLanc; a row with NULL DtFim_ich is treated as an open-ended period still in force.
         /// </summary>
         public IEnumerable<string> ListarAgrupamentosVigentes(int IdEmpresa, DateTime dataLanc)
         {
@@ -34,7 +33,8 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
                     IntegracaoContabilHCMGrupo ichg ON ich.Num_ich = ichg.NumIch_ichg
                 WHERE 
                     ich.Empresa_ich = @IdEmpresa
-                    AND @dataLanc BETWEEN ich.DtInicio_ich AND ich.DtFim_ich
+                    AND @dataLanc >= ich.DtInicio_ich
+                    AND (ich.DtFim_ich IS NULL OR @dataLanc <= ich.DtFim_ich)
                 ";
 
             return UAUConnection.Query<string>(query, new { IdEmpresa, dataLanc }, UAUTransaction);
@@ -83,13 +83,13 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
 						(@dtIni >= DtInicio_ich and (DtFim_ich IS NULL or @dtIni < DtFim_ich)) 
 					)";
 
-            // A missing end date is sent as DateTime.MaxValue so an open-ended period overlaps
+            // A missing end date is sent as DateTime.MaxValue.Date so an open-ended period overlaps
             // every later start. Both dates are truncated to the day.
             return UAUConnection.Query<IntegracaoContabilHCM>(queryVigencia, new
             {
                 empresa = codEmp,
                 dtIni = dataInicio.Date,
-                dtFim = dataFim.HasValue ? dataFim.Value.Date : DateTime.MaxValue,
+                dtFim = dataFim.HasValue ? dataFim.Value.Date : DateTime.MaxValue.Date,
                 itemAtual
             }, UAUTransaction).AsList().Count > 0;
         }
