@@ -205,7 +205,7 @@ SELECT Grupo_pfhp FROM PendenciaFinanceiraHCMPagamento PFHP JOIN DadosProcParam 
 	ON PFHP.NumProc_pfhp = DPP.NumProc_ProcPar AND PFHP.EmpresaProc_pfhp = DPP.Empresa_ProcPar AND PFHP.ObraProc_pfhp = DPP.Obra_ProcPar
 WHERE 
 	PFHP." + (numRateio.HasValue ? "NumPfhr_pfhp" : "NumPfh_pfhp") + @" = @numPendencia
-	AND DPP.TipoImposto_ProcPar IN (14,0,5))";
+	AND DPP.TipoImposto_ProcPar IN (14,0,5) AND PFHP.Grupo_pfhp <> '')";
 
       // @numPendencia carries the rateio number when one is present, matching the column chosen in
       // the subquery above.
