@@ -158,16 +158,15 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
         }
 
         /// <summary>
-        /// Apportionments are matched by title number, not by NumPfh_pfhr. This removes every
-        /// apportionment sharing the pending item's NumTit, including ones whose payments the
-        /// previous step did not select.
+        /// Apportionments are matched by NumPfh_pfhr, the same link the previous step used
+        /// to select their payments.
         /// </summary>
         private void RemoverPendenciaFinanceiraHCMRateio(int idPendencia)
         {
             var query = @"
                         DELETE pfhr
                         FROM PendenciaFinanceiraHCMRateio pfhr
-                        INNER JOIN PendenciaFinanceiraHCM pfh ON pfh.NumTit_pfh = pfhr.NumTit_pfhr
+                        INNER JOIN PendenciaFinanceiraHCM pfh ON pfh.Num_pfh = pfhr.NumPfh_pfhr
                         WHERE pfh.Num_pfh = @Num_Pfh";
 
             UAUConnection.Execute(query, new { Num_Pfh = idPendencia }, UAUTransaction);
