@@ -486,28 +486,34 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
     public bool Excluir(IEnumerable<int> itens)
     {
       int num1 = 0;
-      string sql1 = "DELETE\r\n                          FROM\r\n                            PendenciaFinanceiraHCMPagamento\r\n                         WHERE NumPfhr_pfhp in (SELECT Num_pfhr from PendenciaFinanceiraHCMRateio where NumPfh_pfhr in @itens)";
-      int num2 = num1 + this.UAUConnection.Execute(sql1, (object) new
+      int paginas = (int) Math.Ceiling((double) itens.Count<int>() / (double) this.ItensPagina);
+      for (int index = 0; index < paginas; ++index)
       {
-        itens = itens
-      }, this.UAUTransaction, new int?(), new CommandType?());
-      string sql2 = " DELETE FROM PendenciaFinanceiraHCMRateio WHERE NumPfh_pfhr in @itens";
-      int num3 = num2 + this.UAUConnection.Execute(sql2, (object) new
-      {
-        itens = itens
-      }, this.UAUTransaction, new int?(), new CommandType?());
-      string sql3 = "DELETE FROM PendenciaFinanceiraHCMPagamento WHERE NumPfh_pfhp in @itens";
-      int num4 = num3 + this.UAUConnection.Execute(sql3, (object) new
-      {
-        itens = itens
-      }, this.UAUTransaction, new int?(), new CommandType?());
-      string sql4 = "DELETE FROM PendenciaFinanceiraHCM WHERE Num_pfh in @itens";
-      int num5 = num4 + this.UAUConnection.Execute(sql4, (object) new
-      {
-        itens = itens
-      }, this.UAUTransaction, new int?(), new CommandType?());
+        List<int> pagina = itens.Skip<int>(index * this.ItensPagina).Take<int>(this.ItensPagina).ToList<int>();
+        string sql1 = "DELETE\r\n                          FROM\r\n                            PendenciaFinanceiraHCMPagamento\r\n                         WHERE NumPfhr_pfhp in (SELECT Num_pfhr from PendenciaFinanceiraHCMRateio where NumPfh_pfhr in @itens)";
+        int num2 = num1 + this.UAUConnection.Execute(sql1, (object) new
+        {
+          itens = pagina
+        }, this.UAUTransaction, new int?(), new CommandType?());
+        string sql2 = " DELETE FROM PendenciaFinanceiraHCMRateio WHERE NumPfh_pfhr in @itens";
+        int num3 = num2 + this.UAUConnection.Execute(sql2, (object) new
+        {
+          itens = pagina
+        }, this.UAUTransaction, new int?(), new CommandType?());
+        string sql3 = "DELETE FROM PendenciaFinanceiraHCMPagamento WHERE NumPfh_pfhp in @itens";
+        int num4 = num3 + this.UAUConnection.Execute(sql3, (object) new
+        {
+          itens = pagina
+        }, this.UAUTransaction, new int?(), new CommandType?());
+        string sql4 = "DELETE FROM PendenciaFinanceiraHCM WHERE Num_pfh in @itens";
+        int num5 = num4 + this.UAUConnection.Execute(sql4, (object) new
+        {
+          itens = pagina
+        }, this.UAUTransaction, new int?(), new CommandType?());
+        num1 = num5;
+      }
       // The result is true when any of the four statements deleted at least one row.
-      return num5 != 0;
+      return num1 != 0;
     }
 
     /// <summary>
@@ -866,6 +872,8 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
       foreach (IEnumerable<(string Titulo, int EmpresaHCM, DateTime Vencimento, string TipTit, bool ConfirmaTitulo)> valueTupleList in itens)
       {
         int num1 = 0;
+        stringBuilder.Clear();
+        dynamicParameters = new DynamicParameters();
         stringBuilder.AppendLine("UPDATE PendenciaFinanceiraHcm");
         stringBuilder.AppendLine("SET StatusTituloHCM_pfh = temp.ConfirmaTitulo");
         stringBuilder.AppendLine("FROM (VALUES");
