@@ -29,7 +29,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
             if (Num_rmq == -1)
                 return SelectAll<RabbitMQUAU>();
             else
-                return UAUConnection.Query<IRabbitMQUAU>("SELECT * FROM RabbitMQUAU WHERE Num_rmq = @Num_rmq", new { Num_rmq }, UAUTransaction, true);
+                return UAUConnection.Query<RabbitMQUAU>("SELECT * FROM RabbitMQUAU WHERE Num_rmq = @Num_rmq", new { Num_rmq }, UAUTransaction, true);
         }
 
         public IEnumerable<ILogEntradaRabbitMQ> ConsultarLogEntrada(DateTime? DataInicial, DateTime? DataFinal)
