@@ -1385,7 +1385,7 @@ WHERE Empresa_prc = @Empresa
                                     dtjurparc_rec,
                                     case begendparc_rec when 0 then 'Begin' when 1 then 'End' end as 'begendparc_rec',
                                     descr_ctp,
-                                    case tiposeguro_rec when 0 then 'MIP' when 1 then 'DIF' end as 'tiposeguro_rec',
+                                    case tiposeguro_rec when 0 then 'MIP' when 1 then 'DFI' end as 'tiposeguro_rec',
                                     (recebidas.valdescontocondicional_rec + recebidas.valdescontocondicionalconf_rec) AS 'Total_Desconto_Condicional' ,
                                     tipovenc.descr_tv ,
                                     indices.tipo_idx,
