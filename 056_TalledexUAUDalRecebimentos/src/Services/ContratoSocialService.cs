@@ -60,13 +60,14 @@ namespace Talledex.UAU.Dal.Recebimentos.Services
                 " \t\tFROM ContratoEspecialSocioPessoa A \n" +
                 " \t\tGROUP BY Empresa_cesp, NumContrato_ce \n" +
                 " \t) AS SociosEmpresa \n" +
-                " WHERE EmpresaCe_cese = @Empresa AND NumContrato_ce = @NumContrato ",
+                " WHERE EmpresaCe_cese = @Empresa AND NumContrato_ce = @NumContrato \n" +
+                " ORDER BY Tipo DESC ",
                 new { Empresa = empresa, NumContrato = numContrato }, UAUTransaction).ToList();
 
             var listaSocios = new List<string>();
 
-            // Rows arrive in UNION ALL order, with no ORDER BY, so a Tipo 1 (company) row is
-            // expected first. With no matching rows, socios[0] throws rather than returning empty
+            // Rows are ordered by Tipo descending, so a Tipo 1 (company) row comes
+            // first. With no matching rows, socios[0] throws rather than returning empty
             // lists.
             if ((int)socios[0].Tipo == 1)
             {
