@@ -5,13 +5,13 @@ using System;
 namespace Talledex.UAU.Dal.Interfaces.Entity
 {
     /// <summary>
-    /// The key is a string and is marked Key, not ExplicitKey, though a string cannot be generated
+    /// The key is a string and is marked ExplicitKey, since a string cannot be generated
     /// by the database.
     /// </summary>
     [Table("HistoricoPadrao")]
     public interface IHistoricoPadrao : IDataBase
     {
-        [Key]
+        [ExplicitKey]
         string Codigo_cger { get; set; }
 
         string Desc_cger { get; set; }
