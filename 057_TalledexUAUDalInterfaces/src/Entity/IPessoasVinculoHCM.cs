@@ -5,7 +5,7 @@ using System.Data.SqlClient;
 
 namespace Talledex.UAU.Dal.Interfaces.Entity
 {
-    [Table("IPessoasVinculoHCM")]
+    [Table("PessoasVinculoHCM")]
     public interface IPessoasVinculoHCM
     {
         [Key]
