@@ -6,7 +6,7 @@ namespace Talledex.UAU.Dal.Interfaces.Entity
     /// <summary>
     /// Per-sale tax row keyed by sale plus CodDescCon_vimp.
     /// </summary>
-    [TableAttribute("VendasLogParc")]
+    [TableAttribute("VendaImposto")]
     public interface IVendaImposto : IDataBase
     {
         [KeyAttribute]
