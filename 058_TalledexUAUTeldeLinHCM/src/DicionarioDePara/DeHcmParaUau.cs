@@ -111,7 +111,9 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             {
                 var servico = udt.NewService<IIntegracaoWebserviceHCMService>();
                 udt.Begin();
-                servico.ExecuteScriptSincronismo(_script, parametros);
+                // An empty script means no mapped column had a value, so nothing is run.
+                if (_script.Length > 0)
+                    servico.ExecuteScriptSincronismo(_script, parametros);
                 udt.Commit();
             }
 
@@ -130,7 +132,9 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             // This overload does not own udt: it begins and commits on the caller's unit of work
             // and leaves the configuration in place for the next call.
             udt.Begin();
-            servico.ExecuteScriptSincronismo(_script, parametros);
+            // An empty script means no mapped column had a value, so nothing is run.
+            if (_script.Length > 0)
+                servico.ExecuteScriptSincronismo(_script, parametros);
             udt.Commit();
         }
 
@@ -147,7 +151,9 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             {
                 var servico = udt.NewService<IIntegracaoWebserviceHCMService>();
                 udt.Begin();
-                servico.ExecuteScriptSincronismo(_script, parametros);
+                // An empty script means no mapped column had a value, so nothing is run.
+                if (_script.Length > 0)
+                    servico.ExecuteScriptSincronismo(_script, parametros);
                 udt.Commit();
             }
 
@@ -167,7 +173,9 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
 
             var parametros = itensResultado.Where(x => _script.Contains(x.Key));
             var servico = udt.NewService<IIntegracaoWebserviceHCMService>();
-            servico.ExecuteScriptSincronismo(_script, parametros);
+            // An empty script means no mapped column had a value, so nothing is run.
+            if (_script.Length > 0)
+                servico.ExecuteScriptSincronismo(_script, parametros);
         }
 
         /// <summary>
@@ -197,7 +205,9 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
 
                     for (int i = 0; i < totalItens; i++)
                     {
+                        int inicioUpdate = insert.Length;
                         insert.AppendFormat(QUEBRA_LINHA + UPDATE_TEMPLATE, item.Key.ToString());
+                        int inicioSet = insert.Length;
 
                         // Auto-increment columns are never SET. The search column is kept here
                         // only so its ERP name can become the left side of the WHERE.
@@ -228,7 +238,12 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
                         }
 
                         // Drops the trailing ", " left by the last SET item. If no column
-                        // qualifies, this removes the last two characters of "SET " instead.
+                        // is set, the UPDATE for this row is dropped.
+                        if (insert.Length == inicioSet)
+                        {
+                            insert.Length = inicioUpdate;
+                            continue;
+                        }
                         insert.Remove(insert.Length - 2, 2);
 
                         if (PrecisaJoin)
@@ -253,6 +268,10 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
 
                 }
             }
+
+            // No UPDATE was built; an empty TRY block is not valid T-SQL, so no script is returned.
+            if (insert.Length == 0)
+                return string.Empty;
 
             // The TRY/CATCH re-raises the error with its own message, severity and state, so the
             // caller's transaction sees the failure.
@@ -290,9 +309,9 @@ END CATCH";
                     var joinValid = new StringBuilder();
                     var posicoes = 0;
 
-                    // In list mode a column is kept if any key has its prefix plus "_", or if the
-                    // search key is present at all.
-                    var colunas = item.Where(coluna => (!isList && itensResultado.ContainsKey(coluna.colunaHCM) || (isList && itensResultado.Keys.Any(x => x.StartsWith(coluna.colunaHCM + "_") || x == _colunaBusca))) && !coluna.isAutoIncrement).Select(coluna => coluna);
+                    // In list mode a column is kept if any key has its prefix plus "_", or if it is
+                    // the search column and the search key is present.
+                    var colunas = item.Where(coluna => (!isList && itensResultado.ContainsKey(coluna.colunaHCM) || (isList && (itensResultado.Keys.Any(x => x.StartsWith(coluna.colunaHCM + "_")) || (coluna.colunaHCM == _colunaBusca && itensResultado.ContainsKey(_colunaBusca))))) && !coluna.isAutoIncrement).Select(coluna => coluna);
 
                     foreach (var item2 in colunas.Select(x => x.coluna).Distinct())
                     {
@@ -318,6 +337,9 @@ END CATCH";
                             joinValid.Append($"{QUEBRA_LINHA}{IDENT}\t AND {item.Key}.{item3}  =  LISTA_INSERT.{item3}");
                         }
                     }
+
+                    if (posicoes == 0)
+                        continue;
 
                     columns.Remove(columns.Length - 2, 2);
 
@@ -384,6 +406,10 @@ END CATCH";
 
                 }
             }
+
+            // No INSERT was built; an empty TRY block is not valid T-SQL, so no script is returned.
+            if (insert.Length == 0)
+                return string.Empty;
 
             return $@"BEGIN TRY
 {insert.ToString()}
