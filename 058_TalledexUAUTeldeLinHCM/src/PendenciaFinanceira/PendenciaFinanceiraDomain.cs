@@ -29,7 +29,7 @@ namespace Talledex.UAU.TeldeLin.HCM.PendenciaFinanceira
 
         public IPendenciaFinanceiraHCM CreateNew()
         {
-            return Activator.CreateInstance<IPendenciaFinanceiraHCM>();
+            return FabricaServicos.CriarInstanciaObjeto<IPendenciaFinanceiraHCM>();
         }
 
         public PendenciaFinanceiraDomain()
@@ -153,7 +153,7 @@ namespace Talledex.UAU.TeldeLin.HCM.PendenciaFinanceira
 
         /// <summary>
         /// Marks the given titles as confirmed in a single transaction. A failure is rolled back
-        /// and swallowed, so the caller gets no signal that the update did not happen.
+        /// and the exception is rethrown to the caller.
         /// </summary>
         public void SetTituloConfirmado(IEnumerable<(string numTitulo, int empFil, DateTime numTituloDat, string numSeqTit, bool isBaixado)> itens)
         {
@@ -174,6 +174,7 @@ namespace Talledex.UAU.TeldeLin.HCM.PendenciaFinanceira
                 catch (Exception)
                 {
                     unitOfWork.Abort();
+                    throw;
                 }
             }
             return;
