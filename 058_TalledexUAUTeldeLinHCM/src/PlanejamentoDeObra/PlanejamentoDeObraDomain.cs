@@ -276,6 +276,10 @@ namespace Talledex.UAU.TeldeLin.HCM.PlanejamentoDeObra
 						{
 							return $"O novo planejamento tem uma sobreposição de data fim indefinida com um planejamento com Id {planejamento.Num_ivh}.";
 						}
+						else if(novoPlanejamento.DtFim_ivh.HasValue && novoPlanejamento.DtInicio_ivh <= planejamento.DtInicio_ivh && novoPlanejamento.DtFim_ivh >= planejamento.DtInicio_ivh)
+						{
+							return $"O período do novo planejamento contém o período de um planejamento com Id {planejamento.Num_ivh}.";
+						}
 					}
 				}
 			}
