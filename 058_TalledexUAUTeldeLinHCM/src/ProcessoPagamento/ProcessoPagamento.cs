@@ -266,9 +266,9 @@ namespace Talledex.UAU.TeldeLin.HCM.ProcessoPagamento
                 }
                 catch
                 {
-                    // 0 is returned on any error, so a genuine type of 0 cannot be told apart from
-                    // a failure.
-                    return 0;
+                    // Errors are passed on to the caller, so a genuine type of 0 is never confused
+                    // with a failure.
+                    throw;
                 }
             }
         }
