@@ -76,11 +76,10 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
             foreach (var pendenciasPorEmpresaSelecionada in pendenciasAgrupadasPorEmpresaSelecionada)
             {
                 EmpresaExecucao = short.Parse(pendenciasPorEmpresaSelecionada.Key);
-                foreach (var item in pendenciasPorEmpresaSelecionada)
+                foreach (var item in pendenciasPorEmpresaSelecionada.GroupBy(x => (x["DATLAN"], x["LOTSAP"])).Select(g => g.First()))
                 {
                     // Selects every pending row with the same NUMEMP, DATLAN and LOTSAP as the
-                    // current item, so a batch with several rows is processed once per row in that
-                    // batch.
+                    // current item. Each batch is visited once, through its first row.
                     _contabeisPendenciaAtual = _contabeisPendencia.Where(d => d["NUMEMP"] == item["NUMEMP"]
                                                                               && d["DATLAN"] == item["DATLAN"]
                                                                               && d["LOTSAP"] == item["LOTSAP"])
@@ -233,11 +232,11 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
     /// <param name="resposta">Objeto contendo a resposta da API.</param>
     private void ProcessarResposta(LancFiscalLog resposta)
     {
-        // On failure, only 1 is counted as failed, whatever the number of rows in the batch.
+        // On failure, every row in the batch is counted as failed.
         if (!resposta.Sucesso)
         {
             this.AddLog("Erro ao processar dados da pendência contábil empresa HCM : " + _contabeisPendenciaAtual[0]["NUMEMP"] + ", Data lançamento: " + _contabeisPendenciaAtual[0]["DATLAN"] + ", Lote: " + _contabeisPendenciaAtual[0]["LOTSAP"]);
-            this.AdicioneContador(int.Parse(_contabeisPendenciaAtual[0]["NUMEMP"]), false, 1);
+            this.AdicioneContador(int.Parse(_contabeisPendenciaAtual[0]["NUMEMP"]), false, _contabeisPendenciaAtual.Count);
             this.AddLog(resposta.Mensagem);
         }
     }
@@ -247,13 +246,6 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
         // Collects ids only of pending rows whose NUMEMP/DATLAN/LOTSAP key is still present after
         // filtering and grouping.
         var pendenciasId = _contabeisPendenciaAtual.Where(x => _dadosTabelaContabeis.Any(y => y.ContainsKey("NUMEMP") && y["NUMEMP"].Equals(x["NUMEMP"]) && y.ContainsKey("DATLAN") && y["DATLAN"].Equals(x["DATLAN"]) && y.ContainsKey("LOTSAP") && y["LOTSAP"].Equals(x["LOTSAP"]))).Select(x => x["id"]).ToList();
-
-        // The success counters are added before the web service confirms. A later confirmation
-        // error still leaves them counted as successes.
-        foreach (var agrupaItemContabil in _contabeisPendenciaAtual.Where(x => _dadosTabelaContabeis.Any(y => y.ContainsKey("NUMEMP") && y["NUMEMP"].Equals(x["NUMEMP"]) && y.ContainsKey("DATLAN") && y["DATLAN"].Equals(x["DATLAN"]) && y.ContainsKey("LOTSAP") && y["LOTSAP"].Equals(x["LOTSAP"]))).GroupBy(x => x["NUMEMP"]))
-        {
-            AdicioneContador(int.Parse(agrupaItemContabil.Key), true, agrupaItemContabil.Count());
-        }
 
         var result = Webservice.ConfirmarPendencias(pendenciasId.Select(x => new integracoesConfirmarPendenciasInPendencia
         {
@@ -281,6 +273,12 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
         else
         {
             AddLog($"pendência contábil confirmada e dados importados com sucesso empresa HCM: {_contabeisPendenciaAtual[0]["NUMEMP"]}, Data lançamento: {_contabeisPendenciaAtual[0]["DATLAN"]}, Lote: {_contabeisPendenciaAtual[0]["LOTSAP"]}", false);
+
+            // The success counters are added only after the web service confirms.
+            foreach (var agrupaItemContabil in _contabeisPendenciaAtual.Where(x => _dadosTabelaContabeis.Any(y => y.ContainsKey("NUMEMP") && y["NUMEMP"].Equals(x["NUMEMP"]) && y.ContainsKey("DATLAN") && y["DATLAN"].Equals(x["DATLAN"]) && y.ContainsKey("LOTSAP") && y["LOTSAP"].Equals(x["LOTSAP"]))).GroupBy(x => x["NUMEMP"]))
+            {
+                AdicioneContador(int.Parse(agrupaItemContabil.Key), true, agrupaItemContabil.Count());
+            }
         }
 
         return confirmaPendencias;
@@ -474,6 +472,7 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
         }
         else
         {
+            _configAgrupamento = null;
             resultado.AddRange(AgruparPendenciasContabeisPadrao());
         }
         
@@ -539,8 +538,8 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
     
     public List<Dictionary<string, string>> AgruparPendenciasContabeisConfigurado(List<string> camposConfigurados)
     {
-        // Kept so GetObs_lf can list the configured fields later. It stays set for later batches
-        // that use the default grouping.
+        // Kept so GetObs_lf can list the configured fields later. It is cleared when a batch
+        // uses the default grouping.
         _configAgrupamento = camposConfigurados;
         return dadosFiltradosAgrupamento
             .GroupBy(p => new
@@ -554,7 +553,6 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
                 ValoresCamposConfigurados = string.Join("|",
                     camposConfigurados
                         .Select(campo => p.ContainsKey(campo) ? p[campo] : string.Empty)
-                        .OrderBy(v => v)
                 )
             })
             .OrderBy(g => g.Key.Empresa)
@@ -697,6 +695,7 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
 
     private bool? _possuiConfiguracaoContaReduzida;
     private int? _ultimaEmpresaContaReduzida;
+    private string _ultimaDataContaReduzida;
     private bool PossuiConfiguracaoContaReduzida(int idEmpresa, string dtaLanc)
     {        
         // valida se a dtaLanc veio no formato data, caso não vier (throw exception "dataLanc deve ser uma data válida")
@@ -735,12 +734,12 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
         try {
             var dtaLanc = dict["DATLAN"];
 
-            // Re-queried only when the company changes. The date used is that of the first row
-            // seen for the company, so a later date in another year reuses the same answer.
-            if (_possuiConfiguracaoContaReduzida == null || _ultimaEmpresaContaReduzida != idEmpresa)
+            // Re-queried when the company or the entry date changes.
+            if (_possuiConfiguracaoContaReduzida == null || _ultimaEmpresaContaReduzida != idEmpresa || _ultimaDataContaReduzida != dtaLanc)
             {
                 _possuiConfiguracaoContaReduzida = PossuiConfiguracaoContaReduzida(idEmpresa, dtaLanc);
                 _ultimaEmpresaContaReduzida = idEmpresa;
+                _ultimaDataContaReduzida = dtaLanc;
             }
 
             // Se a empresa possui configuração de conta reduzida, usar o método específico
@@ -754,7 +753,8 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
                 }
 
                 // Tenta retornar da cache
-                if (_cacheContasReduzidas.TryGetValue(contaReduzida, out var contaCompleta))
+                var chaveCache = $"{idEmpresa}|{(DateTime.TryParse(dtaLanc, out var dataCache) ? dataCache.Year.ToString() : dtaLanc)}|{contaReduzida}";
+                if (_cacheContasReduzidas.TryGetValue(chaveCache, out var contaCompleta))
                 {
                     // A null entry is a cached miss, so the failure is logged again without
                     // querying.
@@ -776,7 +776,7 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
                     
                     AddLog($"Conta [{contaReduzida}] não é válida como conta reduzida no lançamento: Empresa {dict["NUMEMP"]}, Filial {codfil}, Data {dict["DATLAN"]}, Lote {dict["LOTSAP"]}, NUMCAD {numcad}, CODCAL {codcal}, CODCLC {codclc}");
                     
-                    _cacheContasReduzidas[contaReduzida] = null; // Cache negativo para conta inválida             
+                    _cacheContasReduzidas[chaveCache] = null; // Cache negativo para conta inválida             
 
                     return null;
                 }
@@ -785,14 +785,14 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
                     var contasCompletas = BuscaContaCompletaPorContaReduzida(idEmpresa, dict["DATLAN"], contaReduzidaInt);
                     if (!contasCompletas.Any())
                     {
-                        _cacheContasReduzidas[contaReduzida] = null; // Cache negativo
+                        _cacheContasReduzidas[chaveCache] = null; // Cache negativo
                         AddLog($"Conta contábil não encontrada para a conta reduzida {contaReduzida} no lançamento: Empresa {dict["NUMEMP"]}, Data {dict["DATLAN"]}, Lote {dict["LOTSAP"]}");
                         return null;
                     }
 
                     // When several full accounts match, the first returned is used.
                     contaCompleta = contasCompletas.First().plc;
-                    _cacheContasReduzidas[contaReduzida] = contaCompleta; // Cache positivo
+                    _cacheContasReduzidas[chaveCache] = contaCompleta; // Cache positivo
 
                     return contaCompleta;
                 }
@@ -810,7 +810,7 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
                     }
                     
                     AddLog(mensagemErro);
-                    _cacheContasReduzidas[contaReduzida] = null; // Cache negativo para erro
+                    _cacheContasReduzidas[chaveCache] = null; // Cache negativo para erro
                     return null;
                 }
             }
