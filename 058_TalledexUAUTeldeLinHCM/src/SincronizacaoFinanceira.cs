@@ -198,7 +198,9 @@ namespace Talledex.UAU.TeldeLin.HCM
 			var ws = Webservice.ConfirmarPendencias(idPendencias.Select(x => new integracoesConfirmarPendenciasInPendencia() { id = x, status = "C" }).ToArray(), ref erroLog);
 			if (String.IsNullOrWhiteSpace(ws.erroExecucao))
 			{
-				return !ws.pendencia.Any(x => x.status == "E");
+				// The lot is kept when at least one of its ids was not rejected with status "E",
+				// whether or not the reply lists the accepted ids.
+				return idPendencias.Any(id => ws.pendencia == null || !ws.pendencia.Any(x => x.id == id && x.status == "E"));
 			}
 
 			return false;
@@ -214,8 +216,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 		{
 			try
 			{
-				// One query is built per pending item. Two items with the same IDPROC and NUMEMP
-				// therefore ask for the same rows twice.
+				// One query is built per distinct IDPROC and NUMEMP pair of the pending items.
 				var tabelaRetorno = Webservice.ConsultarTabelas(new integracoesConsultarTabelasIn() { consulta = this.CriaConsultaPendencia() }, x => AddLogInconsistenciaPreenchida(x)).ocorrencia;
 				return tabelaRetorno
 					?.Where(x => x.resultado != null)
@@ -266,7 +267,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 		integracoesConsultarTabelasInConsulta[] CriaConsultaPendencia()
 		{
 			List<integracoesConsultarTabelasInConsulta> criterioConsulta = new List<integracoesConsultarTabelasInConsulta>();
-			foreach (var pendencia in _empresasPendencia)
+			foreach (var pendencia in _empresasPendencia.GroupBy(x => new { IDPROC = x["IDPROC"], NUMEMP = x["NUMEMP"] }).Select(x => x.First()))
 			{
 				var consulta = new integracoesConsultarTabelasInConsulta()
 				{
@@ -463,6 +464,10 @@ namespace Talledex.UAU.TeldeLin.HCM
 													IncluaValoresAtualizarPendencia(pendencia, idPendenciaExistente);
 													deParaPendencia.ExecutarScriptAlteracao(pendencia, udt);
 												}
+												else
+												{
+													deParaPendencia.ExecutarScriptInsert(pendencia, udt);
+												}
 											}
 										}
 										else
@@ -503,9 +508,9 @@ namespace Talledex.UAU.TeldeLin.HCM
 								}
 							}
 
-							// The lot is committed only when HCM accepts the confirmation of every
-							// item. Otherwise the UAU rows are rolled back and the items stay
-							// pending in HCM.
+							// The lot is committed when HCM accepts the confirmation of at least
+							// one item, so confirmed items are kept in UAU. Otherwise the UAU rows
+							// are rolled back and the items stay pending in HCM.
 							if (!lotePendenteUau)
 							{
 								if (ConfirmaPendencias(loteAgrupado.Key.IDPROC, loteAgrupado.Key.NUMEMP))
