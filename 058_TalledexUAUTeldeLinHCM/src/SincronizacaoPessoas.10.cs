@@ -91,9 +91,12 @@ namespace Talledex.UAU.TeldeLin.HCM
                     AddLogInconsistenciaPreenchida(x);
                 });
 
-                // First throws when the query returns no occurrence, and a null response leaves
-                // campoCPF null, which makes SelectMany throw.
-                var campoCPF = pensaoJudicial?.ocorrencia?.First().resultado.ToList();
+                // A null response or a query with no occurrence stops the sync with a clear message.
+                var campoCPF = pensaoJudicial?.ocorrencia?.FirstOrDefault()?.resultado?.ToList();
+                if (campoCPF == null)
+                {
+                    throw new ArgumentException($"Não foi possível sincronizar dependente pois não foram encontrados os dados da pessoa do dependente número {chave.NumDep} no HCM (Empresa = {chave.NumEmp}, tipo colaborador = {GetDescricaoTipoPessoa(chave.TipCol)}, código = {chave.NumCad})");
+                }
                 pendenciaFun.campo.AddRange(campoCPF
                 .SelectMany(i => i.campo)
                 .Where(x => !pendenciaFun.campo.Exists(y => y.nome == x.nome))
