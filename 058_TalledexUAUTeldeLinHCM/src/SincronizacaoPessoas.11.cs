@@ -108,9 +108,9 @@ namespace Talledex.UAU.TeldeLin.HCM
                         AddLogInconsistenciaPreenchida(x);
                     }).ocorrencia;
 
-                    // Only the first occurrence is read. A null result from the web service turns
-                    // into a NullReferenceException at the AddRange below, not into an empty list.
-                    var tabCampoRets = pendFun?.First().resultado.ToList();
+                    // Only the first occurrence is read. A null or empty result from the web service
+                    // becomes an empty list, so nothing is added below.
+                    var tabCampoRets = pendFun?.FirstOrDefault()?.resultado?.ToList() ?? new List<CampoRetorno>();
                     // Bank-account (R034CON) fields are dropped only when EmpresasHist marks this
                     // company as true, while PIX (R034PIX) fields are always dropped. Fields
                     // already in the pending record are skipped, so values already present win
