@@ -236,9 +236,9 @@ namespace Talledex.UAU.TeldeLin.HCM
                         if (trataListaItens && CampoTabelaTrataLista(ocorrencia.tabela, string.Empty, true) && ocorrencia.campo.Any())
                         {
                             int contNomeCampoFixo = -1;
-                            // This key list names NUMDEP, but the key is read from CODDEP, so a
-                            // CODDEP field is treated as a list item here.
-                            List<string> chaveFixa = new List<string> { "NUMEMP", "TIPCOL", "NUMCAD", "NUMDEP" };
+                            // The key is read from CODDEP, so a CODDEP field is kept out of the
+                            // list items here.
+                            List<string> chaveFixa = new List<string> { "NUMEMP", "TIPCOL", "NUMCAD", "NUMDEP", "CODDEP" };
                             string nomePrimeiroCampoNaoFixaAnterior = ocorrencia.campo.First(x => !chaveFixa.Any(y => y == x.nome)).nome;
 
                             //este novo "foreach" e o objeto "Parallel" eliminado pois se utilizado os itens de pendencia não serão inseridos na ordem correta,
