@@ -100,7 +100,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
                     // The street match ignores accents and case, e.g. "Rua São João" in the
                     // dictionary matches "RUA SAO JOAO" in the lookup.
-                    if (dicionario.ContainsKey(arrChavesDicionario.RuaEnd) && !string.IsNullOrWhiteSpace(dicionario[arrChavesDicionario.RuaEnd]) && RemoverAcentos(x.Endereco_pend.ToUpper()).Contains(RemoverAcentos(dicionario[arrChavesDicionario.RuaEnd].ToUpper())))
+                    if (dicionario.ContainsKey(arrChavesDicionario.RuaEnd) && !string.IsNullOrWhiteSpace(dicionario[arrChavesDicionario.RuaEnd]) && x.Endereco_pend != null && RemoverAcentos(x.Endereco_pend.ToUpper()).Contains(RemoverAcentos(dicionario[arrChavesDicionario.RuaEnd].ToUpper())))
                         return true;
 
                     // A row with no street name, or the only row returned for the postal code, is
