@@ -266,13 +266,17 @@ namespace Talledex.UAU.TeldeLin.HCM
                         {
                             // Every entry sharing the key is removed and then one is added back,
                             // so a key that came from several occurrences ends with a single entry
-                            // holding only that item's id. The loop runs over a ToList copy
+                            // holding all their ids, comma-joined. The loop runs over a ToList copy
                             // because it changes the list it checks.
+                            var idsChave = string.Join(",", pendenciasPerdidas.Where(x => x.empresaHCMiefh == item.empresaHCMiefh &&
+                                                              x.tipoColHcm == item.tipoColHcm &&
+                                                              x.numCadHcm == item.numCadHcm &&
+                                                              x.codDepHCM == item.codDepHCM).Select(x => x.idPendeccia).Distinct());
                             pendenciasPerdidas.RemoveAll(x => x.empresaHCMiefh == item.empresaHCMiefh &&
                                                               x.tipoColHcm == item.tipoColHcm &&
                                                               x.numCadHcm == item.numCadHcm &&
                                                               x.codDepHCM == item.codDepHCM);
-                            pendenciasPerdidas.Add(item);
+                            pendenciasPerdidas.Add((item.empresaHCMiefh, item.tipoColHcm, item.numCadHcm, item.codDepHCM, idsChave));
                         }
                         // Se houver somente uma ocorrência, agrega o id da pendência quando ainda não constar
                         else if (pendenciasPerdidas.Count(x => x.empresaHCMiefh == item.empresaHCMiefh &&
@@ -283,11 +287,13 @@ namespace Talledex.UAU.TeldeLin.HCM
                                                                     x.tipoColHcm == item.tipoColHcm &&
                                                                     x.numCadHcm == item.numCadHcm &&
                                                                     x.codDepHCM == item.codDepHCM);
-                            // Tuples are value types, so this append changes only the local copy
-                            // tpl and leaves the entry stored in the list as it was.
+                            // Tuples are value types, so the changed copy tpl is written back
+                            // to the list.
                             if (!tpl.idPendeccia.Split(',').Any(x => x == item.idPendeccia))
                             {
-                                tpl.idPendeccia += item.idPendeccia;
+                                var idxTpl = pendenciasPerdidas.IndexOf(tpl);
+                                tpl.idPendeccia += "," + item.idPendeccia;
+                                pendenciasPerdidas[idxTpl] = tpl;
                             } 
 
                         }
