@@ -76,13 +76,14 @@ namespace Talledex.UAU.TeldeLin.HCM
                             // so the inserted person is linked before the address, phone and bank
                             // steps look it up by Cod_pes.
                             msgAplica = DeParaInsInt.ExecuteInclusãoPorImportacao(usrAtual, dicionarioCampos);
+                            var qtdCamposAntes = element.Value.campo.Count;
                             GerenciarTabVinculoDep(element.Value, element.Key, out ExisteTabVinculo);
-                            // The zCustomExecutar_ fields are added only on this path. Add throws
-                            // if such a key is already present, and that is caught as
-                            // ArgumentException.
-                            foreach (var campoTrat in element.Value.campo.Where(x => x.nome.StartsWith("zCustomExecutar_")))
+                            // The fields the reload appended, such as the new Cod_pes and
+                            // CodFunc_Dep, and the zCustomExecutar_ fields are set again only on
+                            // this path, so a key already present takes the reloaded value.
+                            foreach (var campoTrat in element.Value.campo.Where((x, indice) => indice >= qtdCamposAntes || x.nome.StartsWith("zCustomExecutar_")))
                             {
-                                dicionarioCampos.Add(campoTrat.nome, campoTrat.valor);
+                                dicionarioCampos[campoTrat.nome] = campoTrat.valor;
                             }
                         }
 
@@ -92,13 +93,10 @@ namespace Talledex.UAU.TeldeLin.HCM
                         {
                             msgAplica += "\r\n\t - " + "Não foi possível obter código da pessoa";
 
-                            if (dicionarioCampos.ContainsKey(InfoRegra.Nome))
+                            if (dicionarioCampos.ContainsKey(InfoRegra.Nome) && dicionarioCampos.ContainsKey(InfoRegra.Cpf))
                             {
-                                // This reads the Cpf key without checking it, unlike the check at
-                                // line 92; a missing Cpf throws here and is caught as
-                                // ArgumentException-derived KeyNotFoundException? No:
-                                // KeyNotFoundException is not an ArgumentException, so it reaches
-                                // the general catch.
+                                // The name and CPF are both present here, so the message can name
+                                // the person.
                                 AddLog("Não foi possível realizar importação da pessoa " + dicionarioCampos[InfoRegra.Nome] + " do CPF " + dicionarioCampos[InfoRegra.Cpf] + "\r\n\t" +
                                     msgAplica, true);
                             }
