@@ -243,14 +243,14 @@ namespace Talledex.UAU.TeldeLin.HCM
             catch (Exception ex)
             {
                 // Any failure is logged with its stack trace and swallowed, and no pending item is
-                // confirmed. The ex.Source printed on the inner exception line belongs to the
-                // outer exception.
+                // confirmed. The source printed on the inner exception line belongs to the
+                // inner exception.
                 var msgErro = $"Não foi possível processar as informações do sincronismo de Funcionarios";
                 msgErro += $"\r\n\t{ex.StackTrace}";
                 msgErro += $"\r\n\tErro: {ex.Message} - {ex.Source}";
                 if (ex.InnerException != null)
                 {
-                    msgErro += $"\r\n\tInnerException: {ex.InnerException.Message} - {ex.Source}";
+                    msgErro += $"\r\n\tInnerException: {ex.InnerException.Message} - {ex.InnerException.Source}";
                 }
                 AddLog(msgErro, true);
             }
