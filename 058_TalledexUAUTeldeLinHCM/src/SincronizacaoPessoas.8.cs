@@ -70,17 +70,18 @@ namespace Talledex.UAU.TeldeLin.HCM
                                 id = item.Value.id
                             };
                             GerenciarTabVinculo(AuxIten, item.Key, out update);
-                            // Dictionary.Add throws ArgumentException on a key that is already
-                            // present. The first catch below logs that and drops the record.
-                            foreach (var campo in AuxIten.campo.Where(x => x.nome != "Cod_pes"))
-                                dicionarioCampos.Add(campo.nome, campo.valor);
+                            // Only the fields the second call added, such as the new Cod_pes, are
+                            // merged; values already converted by IncluaValoresCalculadosFunc are
+                            // kept.
+                            foreach (var campo in AuxIten.campo.Where(x => x.nome == "Cod_pes" || !item.Value.campo.Exists(y => y.nome == x.nome)))
+                                dicionarioCampos[campo.nome] = campo.valor;
                         }
                         // Every table lookup below is keyed by Cod_pes, so a record without one is
                         // logged and dropped.
                         if (!dicionarioCampos.ContainsKey("Cod_pes"))
                         {
                             retorno += "\r\n\t - Não foi possível obter código da pessoa";
-                            if (dicionarioCampos.ContainsKey(pessoaInfo.Nome))
+                            if (dicionarioCampos.ContainsKey(pessoaInfo.Nome) && dicionarioCampos.ContainsKey(pessoaInfo.Cpf))
                                 AddLog($"Não foi possível realizar importação da pessoa { dicionarioCampos[pessoaInfo.Nome] } do CPF { dicionarioCampos[pessoaInfo.Cpf] }\r\n\t{retorno}", true, false, false);
                             else
                                 AddLog($"Não foi possível realizar importação da pessoa referente ao registro de empresa = {item.Key.NumEmp}, tipo = {GetDescricaoTipoPessoa(item.Key.TipCol)}, código = {item.Key.NumCad} no HCM \r\n\t{retorno}", true, false, false);
