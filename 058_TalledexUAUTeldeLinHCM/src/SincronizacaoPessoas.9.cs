@@ -174,11 +174,10 @@ namespace Talledex.UAU.TeldeLin.HCM
 					}
 					return false;
 				}).ToList<string>();
-				// Keys that are not a substring of some selected PIX field are removed, so
-				// unrelated employee fields entered before this call are lost from the dictionary
-				// in this branch.
+				// PIX keys that are not a substring of some selected PIX field are removed; other
+				// fields in the dictionary are kept.
 				foreach (KeyValuePair<string, string> x2 in (from x in value
-				where !camposPIX.Any((string y) => y.Contains(x.Key))
+				where !camposPIX.Any((string y) => y.Contains(x.Key)) && phcm.ChavePIX_Valor_Tipo.Any((string p) => x.Key.StartsWith(p))
 				select x).ToList<KeyValuePair<string, string>>())
 				{
 					value.Remove(x2);
@@ -225,7 +224,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 				// marks that suffix as the default key. This throws if no Preferencial key
 				// remains. The suffix is used as is, so it must match a renumbered index.
 				string preferido = (from x in value.Where((KeyValuePair<string, string> x) => x.Key.StartsWith("Preferencial")).OrderByDescending((KeyValuePair<string, string> x) => x.Value)
-				select x.Key.Replace("Preferencial", "")).First<string>();
+				select x.Key.Replace("Preferencial_", "")).First<string>();
 				value["Padrao_pespix_" + preferido] = "1";
 			}
 		}
@@ -287,11 +286,10 @@ namespace Talledex.UAU.TeldeLin.HCM
 					}
 					return false;
 				}).ToList<string>();
-				// Non-account keys are removed here. Because IncluaValoresCalculadosFunc calls
-				// this before the PIX step, PIX keys without a matching account field are gone
-				// before TrataInformacoesPIX runs.
+				// Account keys that are not part of the selected record are removed here; other
+				// fields, including PIX keys, are kept for TrataInformacoesPIX.
 				foreach (KeyValuePair<string, string> x2 in (from x in value
-				where !camposConta.Any((string y) => y.Contains(x.Key))
+				where !camposConta.Any((string y) => y.Contains(x.Key)) && phcm.ChaveContaBanco_Valor_Agencia.Any((string p) => x.Key.StartsWith(p))
 				select x).ToList<KeyValuePair<string, string>>())
 				{
 					value.Remove(x2);
@@ -359,7 +357,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 				// The default account is chosen by the highest EcoPreferencial value compared as a
 				// string; First throws if none exists.
 				string preferido = (from x in value.Where((KeyValuePair<string, string> x) => x.Key.StartsWith("EcoPreferencial")).OrderByDescending((KeyValuePair<string, string> x) => x.Value)
-				select x.Key.Replace("EcoPreferencial", "")).First<string>();
+				select x.Key.Replace("EcoPreferencial_", "")).First<string>();
 				value["Padrao_pcb_" + preferido] = "1";
 			}
 		}
