@@ -373,7 +373,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
                 LogsEmpresaHCM[(short)EmpresaExecucao]?.Append(log);
 
-                if (atencao || erro)
+                if (erro || (atencao && StatusEmp[(short)EmpresaExecucao] != EnumStatusExecucaoHCM.ERRO))
                     StatusEmp[(short)EmpresaExecucao] = erro ? EnumStatusExecucaoHCM.ERRO : EnumStatusExecucaoHCM.ADVERTENCIA;
 
                 return;
@@ -384,7 +384,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
             if (atencao || erro)
                 foreach (var item in StatusEmp.ToList())
-                    StatusEmp[item.Key] = erro ? EnumStatusExecucaoHCM.ERRO : EnumStatusExecucaoHCM.ADVERTENCIA;
+                    StatusEmp[item.Key] = (erro || item.Value == EnumStatusExecucaoHCM.ERRO) ? EnumStatusExecucaoHCM.ERRO : EnumStatusExecucaoHCM.ADVERTENCIA;
         }
 
         /// <summary>
@@ -429,7 +429,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                         if (atencao || erro)
                             foreach (var item in StatusEmp.ToList())
                             {
-                                if (atencao)
+                                if (atencao && item.Value != EnumStatusExecucaoHCM.ERRO)
                                     StatusEmp[item.Key] = EnumStatusExecucaoHCM.ADVERTENCIA;
                                 if (erro)
                                     StatusEmp[item.Key] = EnumStatusExecucaoHCM.ERRO;
