@@ -122,8 +122,8 @@ namespace Talledex.UAU.TeldeLin.HCM
 
             foreach (var linha in linhas)
             {
-                // Trimming here already removes leading tabs and spaces, so the later tab/indent
-                // check only sees lines whose indentation survived, which after Trim is none.
+                // Trimming here removes leading tabs and spaces, so the later tab/indent
+                // check looks at the original line to see its indentation.
                 var linhaLimpa = linha.Trim();
                 
                 // Remove o prefixo de timestamp (formato: "yyyy-MM-dd HH:mm:ss , ")
@@ -154,7 +154,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                 if (!string.IsNullOrEmpty(linhaLimpa))
                 {
                     // Mantém espaçamento interno para linhas com tabulação
-                    if (linhaLimpa.StartsWith("\t") || linhaLimpa.StartsWith("    "))
+                    if (linha.StartsWith("\t") || linha.StartsWith("    "))
                     {
                         linhaLimpa = "  • " + linhaLimpa.TrimStart();
                     }
@@ -299,7 +299,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                     "\tTipo de data:\t\t " + tipoData + Environment.NewLine +
                     "\tData da pendência:\t " + dataPendencia + Environment.NewLine +
                     Environment.NewLine +
-                    "\tInsumo do Planejamento de Obra:\t " + itemProc.VinculosPL[0].Insumo + Environment.NewLine +
+                    "\tInsumo do Planejamento de Obra:\t " + itemProc.VinculosPL.First(x => x.Tipo.Equals(TypeSafeTipoInsumo.MaoDeObra)).Insumo + Environment.NewLine +
                     "\tTipo do insumo:\t\t\t " + TypeSafeTipoInsumo.MaoDeObra.Descricao + Environment.NewLine +
                     "\tInsumo do Processo de pagamento:\t " + itemProc.CodItem + Environment.NewLine +
                     "\tTipo do insumo:\t\t\t " + itemProc.Tipo.Descricao
