@@ -70,7 +70,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                             pendsFinanc.RemoveAll(x => !itensSelecionados.Any(y => y.VncTit_pfh == x.VncTit_pfh));
                             pendsRat.RemoveAll(x => !itensSelecionados.Any(y => y.VncTit_pfh == x.VncTit_pfhr));
                             pendsFinanc.RemoveAll(pf => pf.Grupo_pfhp != null && pendsFinancGrupo.Exists(pfg => (pfg.Num_pfh == pf.Num_pfh && pfg.Grupo_pfhp == pf.Grupo_pfhp)));
-                            pendsRat.RemoveAll(pr => pr.Grupo_pfhp != null && !pendRatGrupo.Any(prg => prg.Grupo_pfhp == pr.Grupo_pfhp));
+                            pendsRat.RemoveAll(pr => pr.Grupo_pfhp != null && pendRatGrupo.Any(prg => prg.Grupo_pfhp == pr.Grupo_pfhp));
                         }
                         else
                         {
@@ -141,6 +141,10 @@ namespace Talledex.UAU.TeldeLin.HCM
                     foreach (var item in itemGrupo.Pendencias)
                         GerarLogErroProcesso(item.CodRateio != null ? item.CodRateio.Value : item.CodPendencia, item.CodRateio != null, "Erro ao obter informações de pagamento: " + exc.Message + (string.IsNullOrWhiteSpace(exc.InnerException?.Message) ? string.Empty : "\r\n\t" + exc.InnerException.Message));
                     RegistraErros(pendenciaFinanceiraHCMRateio);
+                    if (!listaRemover.Contains(itemGrupo))
+                    {
+                        listaRemover.Add(itemGrupo);
+                    }
                 }
             });
 
