@@ -284,6 +284,10 @@ namespace Talledex.UAU.TeldeLin.HCM
             }
 
             var obpgl = FabricaServicos.CriarInstanciaObjeto<IProcessoPagamentoProxy>();
+            var emissaoOriginal = emissao;
+            var formaOriginal = forma;
+            var tipoIntOriginal = tipoInt;
+            var bancoValOriginal = bancoVal;
             foreach (var item in FinanceiraProc)
             {
                 // For charges paid by electronic debit, the bank capability alone fixes form and
@@ -316,8 +320,12 @@ namespace Talledex.UAU.TeldeLin.HCM
                 // For update types 3 and 5 with electronic debit or no slip type, form, type, bank
                 // and slip type come from the payment proxy configuration, using each item's value
                 // and supplier.
-                if ((emissao == "Débito Eletrônico" || emissao == string.Empty) && (tipoAtualizacao == 3 || tipoAtualizacao == 5))
+                if ((emissaoOriginal == "Débito Eletrônico" || emissaoOriginal == string.Empty) && (tipoAtualizacao == 3 || tipoAtualizacao == 5))
                 {
+                    emissao = emissaoOriginal;
+                    forma = formaOriginal;
+                    tipoInt = tipoIntOriginal;
+                    bancoVal = bancoValOriginal;
                     obpgl.RetornaConfigoFormaTipoPgto(empVal, obra, user, item.valorItemProcesso, item.CodForn_pfhp, ref emissao, ref forma, ref tipoInt, ref bancoVal, ref obsFormPag);
                 }
                 else if (tipBolAux != "Débito Eletrônico")
