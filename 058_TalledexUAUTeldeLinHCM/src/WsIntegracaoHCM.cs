@@ -205,6 +205,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
             // Records with status "E" failed to confirm; they are logged by id but remain in the
             // returned result.
+            if (retorno.pendencia != null)
             foreach (var item in retorno.pendencia.Where(x => x.status == "E"))
             {
                 log.AppendFormat("\tNão foi possivel realizar confirmação do registro de ID = {0}. \r\n\t\tMensagem: {1}\r\n", item.id, item.retorno);
