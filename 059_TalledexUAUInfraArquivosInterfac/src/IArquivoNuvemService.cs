@@ -20,7 +20,7 @@ namespace Talledex.UAU.Infra.Arquivos.Interfaces
         [OperationContract]
         bool UploadDeArquivos(string NomeDoArquivo);
 
-        [OperationContract]
+        [OperationContract(Name = "UploadDeArquivosComKeyPath")]
         bool UploadDeArquivos(string nomeDoArquivo, string keyPath);
 
         [OperationContract]
