@@ -49,8 +49,14 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            // Equality reduces to equal hash values, so a collision makes two different instances
-            // compare as equal.
+            // Instances of this type are compared field by field; other implementations are
+            // compared through their hash values.
+            if (other is ParcelasVencidasDto o)
+            {
+                return Empresa == o.Empresa && Obra == o.Obra && Venda == o.Venda && Mapa == o.Mapa
+                    && Juros == o.Juros && Correcao == o.Correcao
+                    && ValorPresenteParcela == o.ValorPresenteParcela && ValorCorrigido == o.ValorCorrigido;
+            }
             return GetHashCode() == other.GetHashCode();
         }
 
@@ -82,7 +88,7 @@ namespace Talledex.UAU.Dal.Dto.Models
     public class ParcelasRecebidasDto : IEquatable<IParcelasRecebidasDto>, IParcelasRecebidasDto, IDataBase
     {
         /// <summary>
-        /// Equality and hashing use only the eight properties shared with ParcelasVencidasDto.
+        /// Hashing uses only the eight properties shared with ParcelasVencidasDto.
         /// </summary>
         public int Empresa { get; set; }
 
@@ -102,7 +108,7 @@ namespace Talledex.UAU.Dal.Dto.Models
 
         /// <summary>
         /// ReferenciaExterna, Parcela, TipoParcela and IdUnicoParcelaCerc are not part of the hash.
-        /// Two receipts that differ only in these fields compare as equal.
+        /// ReferenciaExterna, Parcela and TipoParcela are still compared by Equals.
         /// </summary>
         public string ReferenciaExterna { get; set; }
 
@@ -128,6 +134,14 @@ namespace Talledex.UAU.Dal.Dto.Models
             if (other is null)
             {
                 return false;
+            }
+            if (other is ParcelasRecebidasDto o)
+            {
+                return Empresa == o.Empresa && Obra == o.Obra && Venda == o.Venda && Mapa == o.Mapa
+                    && Juros == o.Juros && Correcao == o.Correcao
+                    && ValorPresenteParcela == o.ValorPresenteParcela && ValorCorrigido == o.ValorCorrigido
+                    && ReferenciaExterna == o.ReferenciaExterna && Parcela == o.Parcela
+                    && TipoParcela == o.TipoParcela;
             }
             return GetHashCode() == other.GetHashCode();
         }
