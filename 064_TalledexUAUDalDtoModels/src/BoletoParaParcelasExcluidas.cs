@@ -30,7 +30,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equal when both hash codes match. A null other, or a non-matching type from the object
+        /// Equal when all six fields match. A null other, or a non-matching type from the object
         /// overload, is never equal.
         /// </summary>
         public bool Equals(IBoletoParaParcelasExcluidas other)
@@ -38,7 +38,12 @@ namespace Talledex.UAU.Dal.Dto.Models
             if (other == null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Empresa == other.Empresa
+                && string.Equals(Obra, other.Obra)
+                && SeuNum == other.SeuNum
+                && Banco == other.Banco
+                && ClienteVen == other.ClienteVen
+                && NumBol == other.NumBol;
         }
 
         /// <summary>
