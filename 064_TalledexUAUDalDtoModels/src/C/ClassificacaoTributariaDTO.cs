@@ -18,11 +18,11 @@ namespace Talledex.UAU.Dal.Dto.Models.C
             => Num_ct == other.Num_ct && NumST_ct == other.NumST_ct && Codigo_ct == other.Codigo_ct && Descricao_ct == other.Descricao_ct && Atinat_ct == other.Atinat_ct && UsrCad_ct == other.UsrCad_ct && DataCad_ct == other.DataCad_ct;
 
         /// <summary>
-        /// The hash throws if any string field is null. XOR lets identical field hashes cancel each
+        /// The hash treats a null string field as zero. XOR lets identical field hashes cancel each
         /// other.
         /// </summary>
         public override int GetHashCode()
-            => Num_ct.GetHashCode() ^ NumST_ct.GetHashCode() ^ Codigo_ct.GetHashCode() ^ Descricao_ct.GetHashCode() ^ Atinat_ct.GetHashCode() ^ UsrCad_ct.GetHashCode() ^ DataCad_ct.GetHashCode();
+            => Num_ct.GetHashCode() ^ NumST_ct.GetHashCode() ^ (Codigo_ct?.GetHashCode() ?? 0) ^ (Descricao_ct?.GetHashCode() ?? 0) ^ Atinat_ct.GetHashCode() ^ (UsrCad_ct?.GetHashCode() ?? 0) ^ DataCad_ct.GetHashCode();
 
         public int Num_ct { get; set; }
         public int NumST_ct { get; set; }
