@@ -5,7 +5,7 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Instant-payment key linked to a person's tax number. It compares equal by a hash of all five
+    /// Instant-payment key linked to a person's tax number. It compares equal by all five
     /// fields.
     /// </summary>
     public class ChavePixPessoasDto: IChavePixPessoasDto
@@ -25,7 +25,11 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             if (other is null)
                 return false;
-            return GetHashCode() == other.GetHashCode();
+            return ativoInativo == other.ativoInativo
+                && chavePix == other.chavePix
+                && chavePixPadrao == other.chavePixPadrao
+                && cpfCnpj == other.cpfCnpj
+                && tipoChavePix == other.tipoChavePix;
         }
 
         /// <summary>
