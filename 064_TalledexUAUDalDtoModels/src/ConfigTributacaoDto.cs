@@ -29,7 +29,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// </summary>
         public override int GetHashCode()
         {
-            return Num_cspc.GetHashCode() ^ Descricao_cspc.GetHashCode() ^ EmpresaEscr_cspc.GetHashCode() ^ Tributacao_cspc.GetHashCode();
+            return Num_cspc.GetHashCode() ^ (Descricao_cspc == null ? 0 : Descricao_cspc.GetHashCode()) ^ EmpresaEscr_cspc.GetHashCode() ^ Tributacao_cspc.GetHashCode();
         }
     }
 }
