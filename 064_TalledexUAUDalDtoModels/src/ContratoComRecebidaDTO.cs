@@ -39,13 +39,19 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equal whenever the hashes match, with no field-by-field check.
+        /// Equal when all seven fields match, checked field by field.
         /// </summary>
         public bool Equals(IContratoComRecebidaDto other)
         {
-            if (other is null)
+            if (!(other is ContratoComRecebidaDto o))
                 return false;
-            return GetHashCode() == other.GetHashCode();
+            return string.Equals(TipoOperacao, o.TipoOperacao)
+                && string.Equals(ReferenciaExternaProjeto, o.ReferenciaExternaProjeto)
+                && string.Equals(ReferenciaExternaContrato, o.ReferenciaExternaContrato)
+                && Mapa == o.Mapa
+                && Empresa == o.Empresa
+                && string.Equals(Obra, o.Obra)
+                && Venda == o.Venda;
         }
 
         /// <summary>
