@@ -61,8 +61,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided by comparing GetHashCode results, so it covers exactly the fields
-        /// hashed below.
+        /// Equality is decided by comparing every field hashed below.
         /// </summary>
         public bool Equals(IContratoDto other)
         {
@@ -71,7 +70,39 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            var o = other as ContratoDto;
+            if (o == null)
+            {
+                return this.GetHashCode() == other.GetHashCode();
+            }
+
+            return TipoOperacao == o.TipoOperacao
+                && ReferenciaExternaProjeto == o.ReferenciaExternaProjeto
+                && ReferenciaExternaContrato == o.ReferenciaExternaContrato
+                && QuadraTorre == o.QuadraTorre
+                && Unidade == o.Unidade
+                && PorcentagemMoraMes == o.PorcentagemMoraMes
+                && PorcentagemMulta == o.PorcentagemMulta
+                && DataAssinatura == o.DataAssinatura
+                && TipoContrato == o.TipoContrato
+                && Valor == o.Valor
+                && MetodoAmortizacao == o.MetodoAmortizacao
+                && IndicePrecosPreObra == o.IndicePrecosPreObra
+                && IndicePrecosPosObra == o.IndicePrecosPosObra
+                && Juros == o.Juros
+                && AplicacaoJuros == o.AplicacaoJuros
+                && ContratoSubstituidoPelaAtualizacao == o.ContratoSubstituidoPelaAtualizacao
+                && ValorDevolver == o.ValorDevolver
+                && StatusContrato == o.StatusContrato
+                && JaRenegociado == o.JaRenegociado
+                && GravameOnus == o.GravameOnus
+                && DomicilioBancario == o.DomicilioBancario
+                && BloqueioFaturamentoContrato == o.BloqueioFaturamentoContrato
+                && idSpe == o.idSpe
+                && Empresa == o.Empresa
+                && Obra == o.Obra
+                && Venda == o.Venda
+                && PrecoM2 == o.PrecoM2;
         }
 
         /// <summary>
