@@ -31,12 +31,18 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Two units are equal exactly when their combined hashes coincide.
+        /// Two units are equal when all of their fields are equal.
         /// </summary>
         public bool Equals(IContratoUnidadeM2 other)
         {
             if (other is null)
                 return false;
+            if (other is ContratoUnidadeM2 o)
+                return string.Equals(referenciaExterna, o.referenciaExterna)
+                    && string.Equals(Produto, o.Produto)
+                    && string.Equals(Unidade, o.Unidade)
+                    && ValorVendaM2 == o.ValorVendaM2
+                    && string.Equals(Empresa, o.Empresa);
             return GetHashCode() == other.GetHashCode();
         }
 
