@@ -25,14 +25,25 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Null and non-IConstructionCurvePercentDto objects compare unequal. Otherwise only the
-        /// hashes are compared.
+        /// Null and non-IConstructionCurvePercentDto objects compare unequal. Otherwise the hashes
+        /// are compared, and for CurvaObraPercentualDto instances every field is compared as well.
         /// </summary>
         public bool Equals(IConstructionCurvePercentDto other)
         {
             if (other is null)
                 return false;
-            return GetHashCode() == other.GetHashCode();
+            if (GetHashCode() != other.GetHashCode())
+                return false;
+            if (!(other is CurvaObraPercentualDto o))
+                return true;
+            return Id == o.Id
+                && Empresa == o.Empresa
+                && string.Equals(Obra, o.Obra)
+                && Mes == o.Mes
+                && Percentual == o.Percentual
+                && DataCad == o.DataCad
+                && string.Equals(UsrCad, o.UsrCad)
+                && Fechamento == o.Fechamento;
         }
         /// <summary>
         /// Includes Id, DataCad and UsrCad. Two rows with the same month and percentage but
