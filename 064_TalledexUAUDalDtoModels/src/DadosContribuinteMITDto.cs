@@ -56,17 +56,17 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return
             Codigo_emp.GetHashCode() ^
-            CGC_emp.GetHashCode() ^
+            (CGC_emp == null ? 0 : CGC_emp.GetHashCode()) ^
             Cod_pes.GetHashCode() ^
-            Cpf_pes.GetHashCode() ^
-            Nome_pes.GetHashCode() ^
-            Email_pes.GetHashCode() ^
-            Ddd_tel.GetHashCode() ^
-            Fone_tel.GetHashCode() ^
-            Registro_doc.GetHashCode() ^
-            Uf_doc.GetHashCode() ^
+            (Cpf_pes == null ? 0 : Cpf_pes.GetHashCode()) ^
+            (Nome_pes == null ? 0 : Nome_pes.GetHashCode()) ^
+            (Email_pes == null ? 0 : Email_pes.GetHashCode()) ^
+            (Ddd_tel == null ? 0 : Ddd_tel.GetHashCode()) ^
+            (Fone_tel == null ? 0 : Fone_tel.GetHashCode()) ^
+            (Registro_doc == null ? 0 : Registro_doc.GetHashCode()) ^
+            (Uf_doc == null ? 0 : Uf_doc.GetHashCode()) ^
             Num_cspc.GetHashCode() ^
-            Descricao_cspc.GetHashCode() ^
+            (Descricao_cspc == null ? 0 : Descricao_cspc.GetHashCode()) ^
             Tributacao_cspc.GetHashCode()
             ;
         }
