@@ -102,12 +102,12 @@ namespace Talledex.UAU.Dal.Dto.Models
             unchecked
             {
                 int hash = 17;
-                // A zero key contributes 0, so the first step gives 17 * 23 + 0 = 391.
-                hash = hash * 23 + (Num_tibsm != 0 ? Num_tibsm.GetHashCode() : 0);
-                hash = hash * 23 + DataInicio_tibsm.GetHashCode();
+                // The key always contributes 0, since a zero key matches any key in Equals, so the first step gives 17 * 23 + 0 = 391.
+                hash = hash * 23 + 0;
+                hash = hash * 23 + DataInicio_tibsm.Date.GetHashCode();
                 hash = hash * 23 + Aliquota_tibsm.GetHashCode();
                 hash = hash * 23 + NumCid_tibsm.GetHashCode();
-                hash = hash * 23 + DataCad_tibsm.GetHashCode();
+                hash = hash * 23 + DataCad_tibsm.Date.GetHashCode();
                 // Null strings contribute 0 instead of calling GetHashCode on null.
                 hash = hash * 23 + (UsrCad_tibsm?.GetHashCode() ?? 0);
                 hash = hash * 23 + (Desc_cid?.GetHashCode() ?? 0);
