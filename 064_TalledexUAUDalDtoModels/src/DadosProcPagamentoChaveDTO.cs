@@ -27,18 +27,20 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Two keys match whenever their hashes are equal, without a direct field comparison.
+        /// Two keys match when company, project and process number are all equal.
         /// </summary>
         public bool Equals(IDadosProcPagamentoChaveDTO other)
         {
             if (other is null)
                 return false;
-            return GetHashCode() == other.GetHashCode();
+            return Empresa_dproc == other.Empresa_dproc
+                && Obra_dproc == other.Obra_dproc
+                && NumProc_dproc == other.NumProc_dproc;
         }
 
         /// <summary>
         /// Hashes company, project and process number in that order. Any field added to the key
-        /// must also be added here to affect equality.
+        /// must also be added here and in Equals.
         /// </summary>
         public override int GetHashCode()
         {
