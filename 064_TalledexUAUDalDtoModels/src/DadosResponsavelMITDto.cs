@@ -25,7 +25,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// </summary>
         public bool Equals(IDadosResponsavelMITDto other)
         {
-            return (
+            return other != null && (
             Cod_pes == other.Cod_pes &
             Cpf_pes == other.Cpf_pes &
             Nome_pes == other.Nome_pes &
@@ -43,13 +43,13 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return
             Cod_pes.GetHashCode() ^
-            Cpf_pes.GetHashCode() ^
-            Nome_pes.GetHashCode() ^
-            Email_pes.GetHashCode() ^
-            Ddd_tel.GetHashCode() ^
-            Fone_tel.GetHashCode() ^
-            Registro_doc.GetHashCode() ^
-            Uf_doc.GetHashCode();
+            (Cpf_pes?.GetHashCode() ?? 0) ^
+            (Nome_pes?.GetHashCode() ?? 0) ^
+            (Email_pes?.GetHashCode() ?? 0) ^
+            (Ddd_tel?.GetHashCode() ?? 0) ^
+            (Fone_tel?.GetHashCode() ?? 0) ^
+            (Registro_doc?.GetHashCode() ?? 0) ^
+            (Uf_doc?.GetHashCode() ?? 0);
         }
         #endregion
     }
