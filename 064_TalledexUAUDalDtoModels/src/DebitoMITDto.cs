@@ -59,21 +59,21 @@ namespace Talledex.UAU.Dal.Dto.Models
         public override int GetHashCode()
         {
             return
-            CodPgto_tri.GetHashCode() ^
-            CodPgtoVariacao_tri.GetHashCode() ^
-            Periodicidade_tri.GetHashCode() ^
+            (CodPgto_tri?.GetHashCode() ?? 0) ^
+            (CodPgtoVariacao_tri?.GetHashCode() ?? 0) ^
+            (Periodicidade_tri?.GetHashCode() ?? 0) ^
             TipoImposto_tri.GetHashCode() ^
-            Ident_tri.GetHashCode() ^
+            (Ident_tri?.GetHashCode() ?? 0) ^
             ValTributo_tri.GetHashCode() ^
             DebitoScpInc_tri.GetHashCode() ^
             DataComp_tri.GetHashCode() ^
             Empresa_tri.GetHashCode() ^
-            Desc_emp.GetHashCode() ^
+            (Desc_emp?.GetHashCode() ?? 0) ^
             Num_tri.GetHashCode() ^
             DataVenc_tri.GetHashCode() ^
             Cod_pes.GetHashCode() ^
-            Nominal_tri.GetHashCode() ^
-            IdentificadorSCP_efisc.GetHashCode()
+            (Nominal_tri?.GetHashCode() ?? 0) ^
+            (IdentificadorSCP_efisc?.GetHashCode() ?? 0)
             ;
         }
         #endregion
