@@ -19,8 +19,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         public Int64 Num_mpprj { get; set; }
 
         /// <summary>
-        /// Instances count as equal whenever their hash codes match, so every field folded into
-        /// GetHashCode takes part in equality.
+        /// Instances count as equal when every field folded into GetHashCode matches.
         /// </summary>
         public bool Equals(IMapaProjetoRegistroEmpreendimentoDto other)
         {
@@ -29,7 +28,9 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Num_mce == other.Num_mce
+                && String.Equals(this.Descr_mpprj, other.Descr_mpprj)
+                && this.Num_mpprj == other.Num_mpprj;
         }
 
         /// <summary>
@@ -42,7 +43,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// A new property is ignored by Equals until it is hashed here as well.
+        /// A new property should be hashed here and compared in Equals as well.
         /// </summary>
         public override int GetHashCode()
         {
