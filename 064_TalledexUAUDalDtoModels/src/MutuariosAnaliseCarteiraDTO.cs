@@ -51,8 +51,17 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Equality is only a hash comparison. Two records whose six fields differ can still
-            // compare equal if their hashes coincide.
+            // Equality compares the six fields; other implementations fall back to the hash.
+            if (other is MutuariosAnaliseCarteiraDTO o)
+            {
+                return ChaveVenda == o.ChaveVenda
+                    && tipo_pes == o.tipo_pes
+                    && nome_pes == o.nome_pes
+                    && Tipo_Pessoa == o.Tipo_Pessoa
+                    && cpf_pes == o.cpf_pes
+                    && PorcTitular_Cven.Equals(o.PorcTitular_Cven);
+            }
+
             return GetHashCode() == other.GetHashCode();
         }
 
