@@ -84,13 +84,14 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// <inheritdoc/>
         public override int GetHashCode()
         {
-            // Venda is not hashed, so two instalments that match in every other field compare
-            // equal whatever their sale code. The decimal amounts (Juros, Correcao,
+            // Venda is hashed, so two instalments that differ only in their sale code do not
+            // compare equal. The decimal amounts (Juros, Correcao,
             // ValorPresenteParcela, ValorCorrigido) do feed the hash, so any recalculation of
             // interest or correction makes the record unequal to its earlier copy.
             var hash = HashCode.Start;
             hash = hash.Hash(Correcao);
             hash = hash.Hash(Empresa);
+            hash = hash.Hash(Venda);
             hash = hash.Hash(Juros);
             hash = hash.Hash(Mapa);
             hash = hash.Hash(Obra);
