@@ -63,7 +63,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// <summary>
         /// Maps DBNull to null, so callers must handle a missing second-interest date.
         /// </summary>
-        public DateTime? DataSegJuros_Prc { get { return RowInterna["DataSegJuros_Prc"] != DBNull.Value ? (DateTime)RowInterna["DataSegJuros_Prc"] : (DateTime?)null; } set { RowInterna["DataSegJuros_Prc"] = value; } }
+        public DateTime? DataSegJuros_Prc { get { return RowInterna["DataSegJuros_Prc"] != DBNull.Value ? (DateTime)RowInterna["DataSegJuros_Prc"] : (DateTime?)null; } set { RowInterna["DataSegJuros_Prc"] = (object)value ?? DBNull.Value; } }
         public DateTime? Data_Prc { get { return (DateTime)RowInterna["Data_Prc"]; } set { RowInterna["Data_Prc"] = value; } }
         public DateTime DtParc_Prc { get { return (DateTime)RowInterna["DtParc_Prc"]; } set { RowInterna["DtParc_Prc"] = value; } }
         /// <summary>
@@ -162,7 +162,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// <summary>
         /// Returns null for DBNull. Any other value is parsed through its string form.
         /// </summary>
-        public int? NumCtp_prc { get { return RowInterna["NumCtp_prc"] == DBNull.Value ? (int?)null : int.Parse(RowInterna["NumCtp_prc"].ToString()); } set { RowInterna["NumCtp_prc"] = value; } }
+        public int? NumCtp_prc { get { return RowInterna["NumCtp_prc"] == DBNull.Value ? (int?)null : int.Parse(RowInterna["NumCtp_prc"].ToString()); } set { RowInterna["NumCtp_prc"] = (object)value ?? DBNull.Value; } }
         public byte OrigemCusta_prc { get { return (byte)RowInterna["OrigemCusta_prc"]; } set { RowInterna["OrigemCusta_prc"] = value; } }
         public byte CobrarTxAdm_prc { get { return (byte)RowInterna["CobrarTxAdm_prc"]; } set { RowInterna["CobrarTxAdm_prc"] = value; } }
         public byte CobrarImposto_prc { get { return (byte)RowInterna["CobrarImposto_prc"]; } set { RowInterna["CobrarImposto_prc"] = value; } }
@@ -173,18 +173,18 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// The parse is into short, so a stored value above 32767 throws OverflowException.
         /// </summary>
         public short TotParcGrupo_prc { get { return short.Parse(RowInterna["TotParcGrupo_prc"].ToString()); } set { RowInterna["TotParcGrupo_prc"] = value; } }
-        public DateTime? DataIniPeriodoAluguel_prc { get { return RowInterna["DataIniPeriodoAluguel_prc"] == DBNull.Value ? (DateTime?)null : (DateTime)RowInterna["DataIniPeriodoAluguel_prc"]; } set { RowInterna["DataIniPeriodoAluguel_prc"] = value; } }
+        public DateTime? DataIniPeriodoAluguel_prc { get { return RowInterna["DataIniPeriodoAluguel_prc"] == DBNull.Value ? (DateTime?)null : (DateTime)RowInterna["DataIniPeriodoAluguel_prc"]; } set { RowInterna["DataIniPeriodoAluguel_prc"] = (object)value ?? DBNull.Value; } }
         public string CapRepasse_Prc { get { return RowInterna["CapRepasse_Prc"].ToString(); } set { RowInterna["CapRepasse_Prc"] = value; } }
         /// <summary>
         /// Returns null for DBNull. A value outside the short range throws OverflowException.
         /// </summary>
-        public short? NumeroBanco_prc { get { return RowInterna["NumeroBanco_prc"] == DBNull.Value ? (short?)null : short.Parse(RowInterna["NumeroBanco_prc"].ToString()); } set { RowInterna["NumeroBanco_prc"] = value; } }
+        public short? NumeroBanco_prc { get { return RowInterna["NumeroBanco_prc"] == DBNull.Value ? (short?)null : short.Parse(RowInterna["NumeroBanco_prc"].ToString()); } set { RowInterna["NumeroBanco_prc"] = (object)value ?? DBNull.Value; } }
         public string ContaBanco_prc { get { return RowInterna["ContaBanco_prc"].ToString(); } set { RowInterna["ContaBanco_prc"] = value; } }
         public int NumPcb_prc { get { return int.Parse(RowInterna["NumPcb_prc"].ToString()); } set { RowInterna["NumPcb_prc"] = value; } }
         /// <summary>
         /// Returns null for DBNull. A non-null value must be typed as byte for the cast to succeed.
         /// </summary>
-        public byte? TipoSeguro_prc { get { return RowInterna["TipoSeguro_prc"] == DBNull.Value ? (byte?)null : (byte)RowInterna["TipoSeguro_prc"]; } set { RowInterna["TipoSeguro_prc"] = value; } }
+        public byte? TipoSeguro_prc { get { return RowInterna["TipoSeguro_prc"] == DBNull.Value ? (byte?)null : (byte)RowInterna["TipoSeguro_prc"]; } set { RowInterna["TipoSeguro_prc"] = (object)value ?? DBNull.Value; } }
         public string CapDescontoCondicional_prc { get { return RowInterna["CapDescontoCondicional_prc"].ToString(); } set { RowInterna["CapDescontoCondicional_prc"] = value; } }
         public int NumMdrPreferencial_prc { get { return int.Parse(RowInterna["NumMdrPreferencial_prc"].ToString()); } set { RowInterna["NumMdrPreferencial_prc"] = value; } }
     }
