@@ -6,8 +6,8 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Instalment tied to a renegotiated boleto. Two instances are equal when their hash codes
-    /// match, and every property feeds the hash.
+    /// Instalment tied to a renegotiated boleto. Two instances are equal when every property
+    /// matches, and every property feeds the hash.
     /// </summary>
     public class ParcelasBoletoRenegociacaoParcelas : IEquatable<IParcelasBoletoRenegociacaoParcelas>, IParcelasBoletoRenegociacaoParcelas
     {
@@ -37,11 +37,21 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return Empresa == other.Empresa
+                && Obra == other.Obra
+                && NumVend == other.NumVend
+                && NumVhist == other.NumVhist
+                && NumParcGer == other.NumParcGer
+                && NumParc == other.NumParc
+                && Tipo == other.Tipo
+                && SeuNum == other.SeuNum
+                && Banco == other.Banco
+                && ClienteVen == other.ClienteVen
+                && NumBol == other.NumBol;
         }
         /// <summary>
         /// The hash visits the fields in a different order from their declarations. Keep the list
-        /// complete: a property left out here has no effect on equality.
+        /// complete: a property left out here has no effect on the hash.
         /// </summary>
         public override int GetHashCode()
         {
