@@ -66,8 +66,8 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is hash-only. A field added to the class must also be added to GetHashCode, or
-        /// it won't affect equality.
+        /// Equality compares the hash and, for this class, every field. A field added to the class must
+        /// also be added to GetHashCode and here, or it won't affect equality.
         /// </summary>
         public bool Equals(IParcelasCatMovFinCAPDto other)
         {
@@ -75,7 +75,33 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            if (this.GetHashCode() != ((IDataBase)other).GetHashCode())
+            {
+                return false;
+            }
+            var o = other as ParcelasCatMovFinCAPDto;
+            if (o == null)
+            {
+                return true;
+            }
+            return Tipo_par == o.Tipo_par
+                && Descricao_par == o.Descricao_par
+                && AtInat_par == o.AtInat_par
+                && DataCad_par == o.DataCad_par
+                && TipoPara_par == o.TipoPara_par
+                && UsrCad_par == o.UsrCad_par
+                && CategParc_par == o.CategParc_par
+                && CategMovFin_par == o.CategMovFin_par
+                && DescricaoCategMovFin == o.DescricaoCategMovFin
+                && Cap_par == o.Cap_par
+                && DescricaoCap == o.DescricaoCap
+                && DesconsiderarNoDescQuitacao_par == o.DesconsiderarNoDescQuitacao_par
+                && DesconsiderarNoEnvioPorEmail_par == o.DesconsiderarNoEnvioPorEmail_par
+                && DesconsiderarNoRateioCobranca_par == o.DesconsiderarNoRateioCobranca_par
+                && ForaIRPF_par == o.ForaIRPF_par
+                && Financiamento_par == o.Financiamento_par
+                && TipoSerie_par == o.TipoSerie_par
+                && AplicarCurvaObra_par == o.AplicarCurvaObra_par;
         }
     }
 }
