@@ -125,16 +125,16 @@ namespace Talledex.UAU.Dal.Dto.Models
             unchecked
             {
 
-                // An id of 0 adds 0, so a new record and a stored one with the same data differ
-                // only by this term.
-                hashCode = (hashCode * 23) + (Num_rs == 0 ? 0 : Num_rs.GetHashCode());
-                hashCode = (hashCode * 23) + DataInicio_rs.GetHashCode();
+                // The id adds 0, since Equals lets an id of 0 match any id, so a new record and a
+                // stored one with the same data share a hash.
+                hashCode = (hashCode * 23) + 0;
+                hashCode = (hashCode * 23) + DataInicio_rs.Date.GetHashCode();
                 hashCode = (hashCode * 23) + ValorImovelNovo_rs.GetHashCode();
                 hashCode = (hashCode * 23) + ValorLoteResidencial_rs.GetHashCode();
                 hashCode = (hashCode * 23) + ValorAluguel_rs.GetHashCode();
                 // A null user adds 0 instead of throwing.
                 hashCode = (hashCode * 23) + (UsrCad_rs?.GetHashCode() ?? 0);
-                hashCode = (hashCode * 23) + DataCad_rs.GetHashCode();
+                hashCode = (hashCode * 23) + DataCad_rs.Date.GetHashCode();
             }
 
             return hashCode;
