@@ -26,11 +26,11 @@ namespace Talledex.UAU.Dal.Dto.Models.S
             => Num_st == other.Num_st && Codigo_st == other.Codigo_st && Descricao_st == other.Descricao_st && Tipo_st == other.Tipo_st && Atinat_st == other.Atinat_st && UsrCad_st == other.UsrCad_st && DataCad_st == other.DataCad_st;
 
         /// <summary>
-        /// XOR of the field hashes throws if Codigo_st, Descricao_st or UsrCad_st is null. Because
+        /// XOR of the field hashes; a null Codigo_st, Descricao_st or UsrCad_st hashes as 0. Because
         /// XOR is order-independent, swapped equal values cancel out.
         /// </summary>
         public override int GetHashCode()
-            => Num_st.GetHashCode() ^ Codigo_st.GetHashCode() ^ Descricao_st.GetHashCode() ^ Tipo_st.GetHashCode() ^ Atinat_st.GetHashCode() ^ UsrCad_st.GetHashCode() ^ DataCad_st.GetHashCode();
+            => Num_st.GetHashCode() ^ (Codigo_st?.GetHashCode() ?? 0) ^ (Descricao_st?.GetHashCode() ?? 0) ^ Tipo_st.GetHashCode() ^ Atinat_st.GetHashCode() ^ (UsrCad_st?.GetHashCode() ?? 0) ^ DataCad_st.GetHashCode();
 
         public Type GetType()
         {
