@@ -75,8 +75,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// TipoOperacao, FracaoIdealTipo and QuantidadeDormitorios are left out of the hash. Two
-        /// units that differ only in those fields therefore compare as equal. Decimal hashing
+        /// TipoOperacao, FracaoIdealTipo and QuantidadeDormitorios are included in the hash. Decimal hashing
         /// ignores trailing zeros, so 10.0 and 10.00 hash the same.
         /// </summary>
         public override int GetHashCode() => HashCode.Start
@@ -84,6 +83,8 @@ namespace Talledex.UAU.Dal.Dto.Models
                                             .Hash(IdentificadorQuadraTorre)
                                             .Hash(IdentificadorUnidade)
                                             .Hash(TipoImovel)
+                                            .Hash(TipoOperacao)
+                                            .Hash(FracaoIdealTipo)
                                             .Hash(FracaoIdeal)
                                             .Hash(MetragemTotal)
                                             .Hash(MetragemUtil)
@@ -97,7 +98,8 @@ namespace Talledex.UAU.Dal.Dto.Models
                                             .Hash(IdSpe)
                                             .Hash(IdUnidade)
                                             .Hash(IdEmpresa)
-                                            .Hash(IdProduto);
+                                            .Hash(IdProduto)
+                                            .Hash(QuantidadeDormitorios);
 
         Type IDataBase.GetType() => this.GetType();
        
