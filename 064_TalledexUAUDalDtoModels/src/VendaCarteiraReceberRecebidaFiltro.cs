@@ -320,12 +320,17 @@ namespace Talledex.UAU.Dal.Dto.Models
 		public override bool Equals(object obj) => Equals(obj as IVendaCarteiraReceberRecebida);
 
 		/// <summary>
-		/// Equality here means the six key fields hash identically.
+		/// Equality here means the six key fields are equal.
 		/// </summary>
 		public bool Equals(IVendaCarteiraReceberRecebida other)
 		{
 			if (other == null) return false;
-			return this.GetHashCode() == other.GetHashCode();
+			return this.Empresa_vcr == other.Empresa_vcr
+				&& string.Equals(this.Obra_vcr, other.Obra_vcr)
+				&& this.NumVend_vcr == other.NumVend_vcr
+				&& this.NumParc_vcr == other.NumParc_vcr
+				&& this.NumParcGer_vcr == other.NumParcGer_vcr
+				&& string.Equals(this.Tipo_vcr, other.Tipo_vcr);
 		}
 
 		/// <summary>
