@@ -7,7 +7,7 @@ namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
     /// Row shape for the sales-portfolio analysis, one property per column. Equality is value-based
-    /// over every property through a single combined hash.
+    /// over every property, and the hash combines every property.
     /// </summary>
     public class VendasAnaliseCarteiraDTO : IEquatable<IVendasAnaliseCarteiraDTO>, IVendasAnaliseCarteiraDTO, IDataBase
     {
@@ -121,17 +121,26 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            // Equality is only hash equality. Two instances with different values whose hashes
-            // collide compare equal, and an instance of another implementing type compares equal
-            // whenever its hash happens to match.
-            return this.GetHashCode() == other.GetHashCode();
+            // Equality compares every public property value of two instances of the same runtime type.
+            if (!(other is VendasAnaliseCarteiraDTO o) || o.GetType() != this.GetType())
+            {
+                return false;
+            }
+            foreach (var p in this.GetType().GetProperties())
+            {
+                if (p.GetIndexParameters().Length == 0 && !object.Equals(p.GetValue(this), p.GetValue(o)))
+                {
+                    return false;
+                }
+            }
+            return true;
         }
 
 
         /// <summary>
-        /// Adding, removing or reordering a Hash call changes every hash and so changes equality.
+        /// Adding, removing or reordering a Hash call changes every hash.
         /// Keep this chain in step with the property list. A property left out of the chain is
-        /// ignored by Equals.
+        /// ignored by the hash.
         /// </summary>
         public override int GetHashCode() =>
 
