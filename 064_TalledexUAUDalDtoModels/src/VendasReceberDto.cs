@@ -62,9 +62,36 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            // This compares hashes only, so a hash collision counts as equality. Equality also
-            // does not require the other object to be this class.
-            return this.GetHashCode() == other.GetHashCode();
+            // Hashes are compared first; for this class every property is then compared as well.
+            // Equality does not require the other object to be this class.
+            if (this.GetHashCode() != other.GetHashCode())
+            {
+                return false;
+            }
+            if (!(other is VendasReceberDto o))
+            {
+                return true;
+            }
+            return string.Equals(ChaveVenda, o.ChaveVenda) && Empresa_prc == o.Empresa_prc
+                && string.Equals(Obra_Prc, o.Obra_Prc) && NumVend_prc == o.NumVend_prc
+                && NumParc_Prc == o.NumParc_Prc && NumParcGer_Prc == o.NumParcGer_Prc
+                && string.Equals(Tipo_Prc, o.Tipo_Prc) && string.Equals(Dados_Gerais_Parcela, o.Dados_Gerais_Parcela)
+                && string.Equals(Tipo_Parcela, o.Tipo_Parcela) && Data_Prc == o.Data_Prc
+                && Valor_Prc.Equals(o.Valor_Prc) && ValParcela_crc.Equals(o.ValParcela_crc)
+                && ValParcelaAntec_crc.Equals(o.ValParcelaAntec_crc) && DataCalc_crc == o.DataCalc_crc
+                && string.Equals(ParametrosParcela, o.ParametrosParcela) && string.Equals(AmortParc_Prc, o.AmortParc_Prc)
+                && string.Equals(BegEndParc_Prc, o.BegEndParc_Prc) && CarenciaAtraso_prc == o.CarenciaAtraso_prc
+                && CarenciaAtrasoCorrecao_prc == o.CarenciaAtrasoCorrecao_prc && string.Equals(CobrarCorrecao_prc, o.CobrarCorrecao_prc)
+                && string.Equals(CobrarImposto_prc, o.CobrarImposto_prc) && string.Equals(CobrarJurosAtr_prc, o.CobrarJurosAtr_prc)
+                && string.Equals(CobrarJurosProRata_prc, o.CobrarJurosProRata_prc) && string.Equals(CobrarMulta_prc, o.CobrarMulta_prc)
+                && string.Equals(CobrarTxAdm_prc, o.CobrarTxAdm_prc) && DtIdxParc_Prc == o.DtIdxParc_Prc
+                && GrupoIdx_Prc == o.GrupoIdx_Prc && string.Equals(IdxReaj_Prc, o.IdxReaj_Prc)
+                && JurosParc_Prc.Equals(o.JurosParc_Prc) && Origem_Prc == o.Origem_Prc
+                && string.Equals(OrigemCusta_prc, o.OrigemCusta_prc) && string.Equals(TipoSeguro_prc, o.TipoSeguro_prc)
+                && ValDescontoCusta_prc.Equals(o.ValDescontoCusta_prc) && ValDescontoImposto_prc.Equals(o.ValDescontoImposto_prc)
+                && ValorResiduo_Prc.Equals(o.ValorResiduo_Prc) && ValorTaxaBol_prc.Equals(o.ValorTaxaBol_prc)
+                && string.Equals(Detalhes_Vencimento, o.Detalhes_Vencimento) && string.Equals(Descr_tv, o.Descr_tv)
+                && string.Equals(Descr_pcb, o.Descr_pcb) && BancoCbc_pcb == o.BancoCbc_pcb;
         }
 
 
