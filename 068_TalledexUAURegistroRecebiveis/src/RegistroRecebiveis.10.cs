@@ -24,8 +24,8 @@ namespace Talledex.UAU.RegistroRecebiveis
         public string TransmitirMutuarioAtualizado()
         {
             // Compares each sale already sent to the registry with the local buyer data and
-            // re-sends, as one batch, every buyer whose fields differ. Always returns an empty
-            // string; the outcome of the send is not reported to the caller.
+            // re-sends every buyer whose fields differ, one batch per development. Always returns
+            // an empty string; the outcome of the send is not reported to the caller.
             using (var uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
             {
                 // Consultar dados do mutuários já transmitidos ao CERC
@@ -110,14 +110,16 @@ namespace Talledex.UAU.RegistroRecebiveis
                         }
                     }
                 }
-                // Every changed buyer goes out in a single request. That request is tagged with
-                // the development id of the first buyer queued, even when buyers from several
-                // developments are in the batch.
+                // Changed buyers go out in one request per development, each tagged with the
+                // id of the development its buyers belong to.
                 if (listaMutuarioAtualizar.Count > 0)
                 {
-                    EnvioEmpreendimentoCompletoDto enviomutuarioCerc = new EnvioEmpreendimentoCompletoDto();
-                    enviomutuarioCerc.MutuarioDto = listaMutuarioAtualizar;
-                    AtualizarMutuariosCerc(enviomutuarioCerc, Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, listaNumMapaConfigEmpreendimento[0]);
+                    foreach (int idMapaConfigEmp in listaNumMapaConfigEmpreendimento.Distinct().ToList())
+                    {
+                        EnvioEmpreendimentoCompletoDto enviomutuarioCerc = new EnvioEmpreendimentoCompletoDto();
+                        enviomutuarioCerc.MutuarioDto = listaMutuarioAtualizar.Where((m, i) => listaNumMapaConfigEmpreendimento[i] == idMapaConfigEmp).ToList();
+                        AtualizarMutuariosCerc(enviomutuarioCerc, Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, idMapaConfigEmp);
+                    }
                 }
                 return "";
             }
