@@ -26,13 +26,13 @@ namespace Talledex.UAU.RegistroRecebiveis
         /// <summary>
         /// Sends each sales contract, then the instalment lists whose first item matches a
         /// contract's external reference. The first 400 response ends the whole send and returns
-        /// the registry's validation errors; contracts already sent stay sent. Any status other
-        /// than 200, 201 or 400 is neither logged nor recorded, and the loop moves on.
+        /// the registry's validation errors; contracts already sent stay sent. Any other contract
+        /// status ends the whole send with a failure and is neither logged nor recorded.
         /// </summary>
         public Helpers.Execucao.IResultValue<bool> TransmitirContratoCerc(IEnvioEmpreendimentoCompletoDto dto, int mapProjeto, string usuarioLogado, int empresa, int numPcb, int vendaHist = 0, TipoRegistroRecebiveis tipoRegistro = 0)
         {
-            // Stays at its default status unless some send returns 200, 201 or 400. An empty
-            // contract list returns it untouched.
+            // Stays at its default status unless a contract is sent or an instalment send returns
+            // 200, 201 or 400. An empty contract list returns it untouched.
             var resultado = Helpers.Execucao.ResultValueEx.NewResultValue<bool>();
             try
             {
@@ -166,6 +166,13 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                         }
                         #endregion
+                        else
+                        {
+                            resultado.AddResultValid(false);
+                            resultado.Status = Helpers.Execucao.StatusReturn.Falha;
+                            resultado.AddMessage("Falha na transmissão do contrato.\n", Helpers.Execucao.StatusPendencia.Aviso);
+                            return resultado;
+                        }
                     }
 
                     // A null instalment collection is allowed and just skips this step. Each
@@ -360,9 +367,9 @@ namespace Talledex.UAU.RegistroRecebiveis
                         {
                             // One contact can hold several addresses separated by ';'. Each piece
                             // is sent on its own, and the DTO's contato field is overwritten in
-                            // place for each one. An empty piece, such as one after a trailing
-                            // ';', is still sent.
-                            var separarEmails = contatoEnvio.contato.Split(';');
+                            // place for each one. Pieces are trimmed, and empty pieces, such as
+                            // one after a trailing ';', are skipped.
+                            var separarEmails = contatoEnvio.contato.Split(';').Select(e => e.Trim()).Where(e => e.Length > 0).ToArray();
 
                             foreach (var email in separarEmails)
                             {
