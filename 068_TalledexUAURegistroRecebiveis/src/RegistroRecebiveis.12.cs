@@ -301,8 +301,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                 // CHAMAR VALIDAÇÃO DE USUÁRIO
                 this.ValidarUsuario(mapaProjeto);
 
-                // erros is shared by the whole batch. Each failure therefore passes every error
-                // collected so far to ObterErroCerc, including those from earlier parcels.
+                // erros is reused across the batch and cleared at each failure, so ObterErroCerc
+                // receives only the errors of the current parcel.
                 var erros = new List<ErrosRetorno>();
 
                 foreach (ParcelaCercDto parcela in parcelas)
@@ -373,6 +373,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 identificadorLog = IdentificadorRegistroRecebiveis.ParcelasAlteracaoParametroFalha;
                                 break;
                         }
+
+                        erros.Clear();
 
                         // Only the errors of the first message are collected.
                         foreach (var item in resposta.response[0].retorno.mensagens[0].erros)
@@ -511,6 +513,8 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                 foreach (var contrato in contratos)
                 {
+                    desmembrarParcelas = 0;
+
                     var parcelasEnvioZerarLista = new List<ParcelaCercDto>();
 
                     var parcelasEnvioDesmembrar = new List<ParcelaCercDto>();
@@ -564,7 +568,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     // empty and nothing is sent for it.
                     if (parcelasRecebidasParcialmente.Count() > 0)
                     {
-                        var listaParcelaCerc = retornoCerc.conteudo;
+                        var listaParcelaCerc = retornoCerc.conteudo ?? new List<ParcelaCercDto>();
                         foreach (var parc in parcelasRecebidasParcialmente)
                         {
                             var idParc = parc.IdentificadorUnicoParcelaCerc;
@@ -588,8 +592,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                                     parcelasEnvioZerarLista.Add(parcelaEnvioZerarLista);
                                     envioEndereco.Add(contrato.Mapa);
 
-                                    // desmembrarParcelas is declared outside the contract loop.
-                                    // Only a "001" remainder resets it, so received pieces are
+                                    // desmembrarParcelas is reset at the start of each contract
+                                    // and by a "001" remainder, so received pieces are
                                     // numbered 1, 2, 3… until their remainder is seen.
                                     desmembrarParcelas++;
 
@@ -654,7 +658,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                         if (retornoAtualizarParcelasCerc.Status == StatusReturn.NotFound)
                         {
                             concluidoSemErros = false;
-                            dadosLog = "Parcelas desmenbar: \n" + retornoAtualizarParcelasCerc.GetMessages("\n");
+                            dadosLog = dadosLog + "\nParcelas desmenbar: \n" + retornoAtualizarParcelasCerc.GetMessages("\n");
                         }
                     }
 
