@@ -69,7 +69,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     }
 
                     // parcelasTransmitidas stays null when the registry returned nothing, and the
-                    // lookup inside the parcel loop reads it without a null check.
+                    // lookup inside the parcel loop then finds no entry.
                     var parcelasTransmitidas = registroRecebiveis.conteudo;
 
                     foreach (IParcelasAReceberDto parcelaAtualizar in parcelasUAU)
@@ -96,7 +96,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             // A parcel is matched to its registry entry by the composite id built
                             // above; FirstOrDefault yields null when the registry has no entry,
                             // and the parcel is then skipped.
-                            var parcelaTransmitidaCercDto = parcelasTransmitidas.Where(x =>
+                            var parcelaTransmitidaCercDto = parcelasTransmitidas?.Where(x =>
                                 x.identificadorUnicoParcelaCerc == parcelaAtualizar.IdUnicoParcelaCerc)
                                 .FirstOrDefault();
 
@@ -104,27 +104,26 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 x.IdentificadorUnicoParcelaCerc == parcelaAtualizar.IdUnicoParcelaCerc)
                                 .FirstOrDefault();
 
-                            if (parcelaTransmitidaCercDto != null && !parcelaAtualizar.Equals(parcelaTransmitidaCercDto) && parcelaAtualizar != null)
+                            if (parcelaTransmitidaCercDto != null && dadosExternosEParcela != null && !parcelaAtualizar.Equals(parcelaTransmitidaCercDto) && parcelaAtualizar != null)
                             {
 
-                                // Only parcels found in the registry's list reach this comparison;
-                                // dadosExternosEParcela comes from a separate query and is not
-                                // checked for null before its members are read.
+                                // Only parcels found in the registry's list and in the separate
+                                // query for dadosExternosEParcela reach this comparison.
                                 if (!parcelaTransmitidaCercDto.aplicacaoRecurso.Equals(dadosExternosEParcela.AplicacaoRecurso))
                                 {
                                     diferencas.Add("aplicacaoRecurso", dadosExternosEParcela.AplicacaoRecurso ?? "");
                                 }
 
-                                if (!parcelaTransmitidaCercDto.dataVencimento.Equals(dadosExternosEParcela.DataVencimento.ToString()))
+                                if (!parcelaTransmitidaCercDto.dataVencimento.Equals(dadosExternosEParcela.DataVencimento?.ToString("yyyy-MM-dd")))
                                 {
                                     diferencas.Add("dataVencimento", $"{dadosExternosEParcela.DataVencimento}");
                                 }
 
 
 
-                                // This test adds the index when the two values are equal, the
-                                // reverse of the other field checks.
-                                if (parcelaTransmitidaCercDto.indiceCorrecao.Equals(dadosExternosEParcela.IndiceCorrecao))
+                                // This test adds the index when the two values differ, like the
+                                // other field checks.
+                                if (!parcelaTransmitidaCercDto.indiceCorrecao.Equals(dadosExternosEParcela.IndiceCorrecao))
                                 {
                                     diferencas.Add("indiceCorrecao", dadosExternosEParcela.IndiceCorrecao ?? "");
                                 }
@@ -134,27 +133,31 @@ namespace Talledex.UAU.RegistroRecebiveis
                                     diferencas.Add("correcao", $"{Math.Round(dadosExternosEParcela.Correcao, 2)}");
                                 }
 
-                                // When any field differs, the registry's own DTO is taken as the
-                                // payload and the map number is queued. The dictionary is cleared
-                                // here, so the send step below only runs if this block did not.
+                                // When any field differs, the registry's DTO is updated with the
+                                // local values and taken as the payload, and the map number is queued.
+                                // The registry returns the status by name ("ABERTA"), while a send
+                                // takes the local code, and an update is sent with operation "A".
                                 if (diferencas.Count > 0)
                                 {
                                     parcelaAtualizar.ReferenciaExterna = parcelaAtualizar.ReferenciaExterna;
 
                                     enviarDados = parcelaTransmitidaCercDto;
+                                    enviarDados.tipoOperacao = "A";
+                                    enviarDados.statusParcela = dadosExternosEParcela.StatusParcela;
+                                    enviarDados.aplicacaoRecurso = dadosExternosEParcela.AplicacaoRecurso;
+                                    enviarDados.dataVencimento = dadosExternosEParcela.DataVencimento?.ToString("yyyy-MM-dd");
+                                    enviarDados.indiceCorrecao = dadosExternosEParcela.IndiceCorrecao;
+                                    enviarDados.correcao = Math.Round(dadosExternosEParcela.Correcao, 2);
                                     listaMap.Add(parcelaAtualizar.Mapa);
-
-                                    diferencas.Clear();
                                 }
                             }
                         }
-                        // The send uses the first queued map number for every parcel, not the map
-                        // of the current parcel.
+                        // The send uses the map of the current parcel.
                         if (diferencas.Count > 0)
                         {
                             List<ParcelaCercDto> enviarCerc = new List<ParcelaCercDto>();
                             enviarCerc.Add(enviarDados);
-                            AtualizarParcelasCerc(enviarCerc, usuariLogado, listaMap[0], TipoRegistroRecebiveis.RecebimentoTotal);
+                            AtualizarParcelasCerc(enviarCerc, usuariLogado, parcelaAtualizar.Mapa, TipoRegistroRecebiveis.RecebimentoTotal);
                             diferencas.Clear();
                         }
                     }
