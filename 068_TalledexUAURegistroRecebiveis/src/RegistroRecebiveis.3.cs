@@ -43,10 +43,13 @@ namespace Talledex.UAU.RegistroRecebiveis
                     {
                         try
                         {
-                            // Fallback for string properties whose stored value is not a string. A
+                            // Fallback: string properties get the stored value's text, other
+                            // properties get the value converted to their type. A
                             // null value stays null here. If this also fails, the property keeps
                             // its default and the error is dropped silently.
-                            prop.SetValue(tipo, data[prop.Name]?.ToString());
+                            prop.SetValue(tipo, prop.PropertyType == typeof(string)
+                                ? data[prop.Name]?.ToString()
+                                : Convert.ChangeType(data[prop.Name], Nullable.GetUnderlyingType(prop.PropertyType) ?? prop.PropertyType));
                         }
                         catch
                         {
