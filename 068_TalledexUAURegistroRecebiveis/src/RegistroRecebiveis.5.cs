@@ -63,18 +63,17 @@ namespace Talledex.UAU.RegistroRecebiveis
                         // Only the first entry of the response is read. The code expects the reply
                         // to always carry at least one entry.
                         var httpStatusDomicilio = responseCercDomicilioBancario.response[0].retorno.codigoHttp;
-                        // 200 and 201 both count as success. Any status other than 200, 201 or 400
-                        // is neither recorded nor reported, and the flow carries on to the next
-                        // step.
+                        // 200 and 201 both count as success. Any other status is reported as a
+                        // failure.
                         if (httpStatusDomicilio == 201 || httpStatusDomicilio == 200)
                         {
                             GravarDomicilioBancarioTransmitido(responseCercDomicilioBancario.response[0].conteudo, usuarioLogado, empresa, numPcb, httpStatusDomicilio);
                             jsonRetornoCerc.AppendLine("Transmissão do domicílio bancário realizada com sucesso.").AppendLine();
                         }
-                        else if (httpStatusDomicilio == 400)
+                        else
                         {
                             jsonRetornoCerc.AppendLine("Falha na transmissão do domicílio bancário.").AppendLine();
-                            // On 400, only the errors of the first message are collected. The call
+                            // On failure, only the errors of the first message are collected. The call
                             // then returns right away, so later steps are not sent.
                             foreach (var retorno in responseCercDomicilioBancario.response[0].retorno.mensagens[0].erros)
                             {
@@ -119,7 +118,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             GravarEmpreendimentoTransmitido(responseCercEmpreendimento.response[0].conteudo, responseCercEmpreendimento.JsonRequisicao, usuarioLogado);
                             jsonRetornoCerc.AppendLine("Transmissão do empreendimento realizada com sucesso.").AppendLine();
                         }
-                        else if (httpStatusEmpreendimento == 400)
+                        else
                         {
                             jsonRetornoCerc.AppendLine("Falha na transmissão do empreendimento.").AppendLine();
                             foreach (var retorno in responseCercEmpreendimento.response[0].retorno.mensagens[0].erros)
@@ -165,7 +164,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 GravarQuadraTorreTransmitidos(responseCercQuadraTorre.response[0].conteudo, responseCercQuadraTorre.JsonRequisicao, usuarioLogado);
                                 jsonRetornoCerc.AppendLine("Transmissão da(s) quadra(s)/torre(s) realizada com sucesso.").AppendLine();
                             }
-                            else if (httpStatusQuadraTorre == 400)
+                            else
                             {
                                 jsonRetornoCerc.AppendLine("Falha na transmissão da quadra/torre.").AppendLine();
                                 foreach (var retorno in responseCercQuadraTorre.response[0].retorno.mensagens[0].erros)
@@ -208,7 +207,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 GravarUnidadesTransmitidas(responseCercUnidade.response[0].conteudo, responseCercUnidade.JsonRequisicao, usuarioLogado);
                                 jsonRetornoCerc.AppendLine("Transmissão da(s) unidade(s) realizada com sucesso.").AppendLine();
                             }
-                            else if (httpStatusUnidade == 400)
+                            else
                             {
                                 jsonRetornoCerc.AppendLine("Falha na transmissão da unidade.").AppendLine();
                                 foreach (var retorno in responseCercUnidade.response[0].retorno.mensagens[0].erros)
@@ -260,7 +259,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 GravarContratoTransmitido(responseCercContrato.response[0].conteudo, responseCercContrato.JsonRequisicao, usuarioLogado, 0);
                                 jsonRetornoCerc.AppendLine("Transmissão do(s) contrato(s) realizada com sucesso.").AppendLine();
                             }
-                            else if (httpStatusContrato == 400)
+                            else
                             {
                                 jsonRetornoCerc.AppendLine("Falha na transmissão do contrato.").AppendLine();
                                 foreach (var retorno in responseCercContrato.response[0].retorno.mensagens[0].erros)
@@ -293,7 +292,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 GravarUnidadesTransmitidas(responseCercUnidadeAtualizar.response[0].conteudo, responseCercUnidadeAtualizar.JsonRequisicao, usuarioLogado);
                                 jsonRetornoCerc.AppendLine("Atualização da(s) unidade(s) realizada com sucesso.").AppendLine();
                             }
-                            else if (httpStatusUnidadeAtualizar == 400)
+                            else
                             {
                                 jsonRetornoCerc.AppendLine("Falha na atualização da unidade.").AppendLine();
                                 foreach (var retorno in responseCercUnidadeAtualizar.response[0].retorno.mensagens[0].erros)
@@ -347,7 +346,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                         {
                                             GravarParcelasContratoTransmitidos(responseCercParcelaContrato.response[0].conteudo, responseCercParcelaContrato.JsonRequisicao, usuarioLogado);
                                         }
-                                        else if (httpStatusParcelaContrato == 400)
+                                        else
                                         {
                                             jsonRetornoCerc.AppendLine("Falha na transmissão das parcelas do contrato.").AppendLine();
                                             foreach (var retorno in responseCercParcelaContrato.response[0].retorno.mensagens[0].erros)
@@ -390,7 +389,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 GravarMutuarioTransmitido(responseCercMutuario.response[0].conteudo, responseCercMutuario.JsonRequisicao, usuarioLogado);
                                 jsonRetornoCerc.AppendLine("Transmissão do(s) mutuário(s) realizada com sucesso.").AppendLine();
                             }
-                            else if (httpStatusMutuario == 400)
+                            else
                             {
                                 jsonRetornoCerc.AppendLine("Falha na transmissão do mutuário.").AppendLine();
                                 foreach (var retorno in responseCercMutuario.response[0].retorno.mensagens[0].erros)
@@ -412,7 +411,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             // A contact may hold several e-mails separated by ';'. Each part is
                             // sent on its own, reusing the same DTO object. After the loop,
                             // contato keeps only the last part.
-                            var email = contatoEmail.contato.Split(';');
+                            var email = contatoEmail.contato.Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries);
                             foreach (var emailIndividual in email)
                             {
                                 contatoEmail.contato = emailIndividual;
@@ -432,7 +431,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                         GravarMutuarioContatoTransmitido(responseCercMutuarioEmail.response[0].conteudo, responseCercMutuarioEmail.JsonRequisicao, usuarioLogado);
                                         jsonRetornoCerc.AppendLine("Transmissão do(s) e-mail(s) do(s) mutuário(s) realizada com sucesso.").AppendLine();
                                     }
-                                    else if (httpStatusMutuarioEmail == 400)
+                                    else
                                     {
                                         jsonRetornoCerc.AppendLine("Falha na transmissão do e-mail do mutuário.").AppendLine();
                                         foreach (var retorno in responseCercMutuarioEmail.response[0].retorno.mensagens[0].erros)
@@ -468,7 +467,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                     GravarMutuarioContatoTransmitido(responseCercMutuarioTelefone.response[0].conteudo, responseCercMutuarioTelefone.JsonRequisicao, usuarioLogado);
                                     jsonRetornoCerc.AppendLine("Transmissão do(s) telefone(s) do(s) mutuário(s) realizada com sucesso.").AppendLine();
                                 }
-                                else if (httpStatusMutuarioTelefone == 400)
+                                else
                                 {
                                     jsonRetornoCerc.AppendLine("Falha na transmissão do telefone do mutuário.").AppendLine();
                                     foreach (var retorno in responseCercMutuarioTelefone.response[0].retorno.mensagens[0].erros)
@@ -538,7 +537,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 GravarMutuarioVinculoContratoTransmitido(responseCercMutuarioVinculoContrato.response[0].conteudo, responseCercMutuarioVinculoContrato.JsonRequisicao, usuarioLogado);
                                 jsonRetornoCerc.AppendLine("Transmissão do(s) vínculo(s) do(s) mutuário(s) com o(s) contrato(s) realizada com sucesso.").AppendLine();
                             }
-                            else if (httpStatusListaVinculos == 400)
+                            else
                             {
                                 jsonRetornoCerc.AppendLine("Falha na transmissão do vínculo do mutuário com o contrato.").AppendLine();
                                 foreach (var retorno in responseCercMutuarioVinculoContrato.response[0].retorno.mensagens[0].erros)
@@ -552,8 +551,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                     }
                 }
 
-                // The result is marked valid with status 200 even when some steps got statuses
-                // other than 200, 201 or 400.
+                // The result is marked valid with status 200 only when no step reported a
+                // failure.
                 resultado.AddResultValid(true);
 
                 resultado.Status = StatusReturn.OK200;
@@ -662,9 +661,9 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                 // This check is the reverse of the one in TransmitirDadosCerc. The reply is
                 // recorded only when the development is already stored with the same registration
-                // number. Otherwise the request is still sent, but its result is ignored and OK is
-                // returned.
-                if (empreendimentoTransmitido)
+                // number. Otherwise the request is still sent; a 400 reply is reported, any other
+                // result is ignored and OK is returned.
+                if (empreendimentoTransmitido || httpStatusEmpreendimento == 400)
                 {
                     if (httpStatusEmpreendimento == 201 || httpStatusEmpreendimento == 200)
                     {
