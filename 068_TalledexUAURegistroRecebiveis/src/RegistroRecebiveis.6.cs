@@ -472,7 +472,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                 {
                     GravarDomicilioBancarioTransmitido(response.response[0].conteudo, usuarioLogado, empresa, numPcb, codigoHttp);
                 }
-                else if (codigoHttp == (int)HttpStatusCode.BadRequest)
+                else
                 {
                     foreach (var erro in response.response[0].retorno.mensagens[0].erros)
                     {
@@ -489,7 +489,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                 {
                     GravarEmpreendimentoTransmitido(response.response[0].conteudo, response.JsonRequisicao, usuarioLogado);
                 }
-                else if (codigoHttp == (int)HttpStatusCode.BadRequest)
+                else
                 {
                     foreach (var erro in response.response[0].retorno.mensagens[0].erros)
                     {
@@ -514,7 +514,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     {
                         GravarQuadraTorreTransmitidos(response.response[0].conteudo, response.JsonRequisicao, usuarioLogado);
                     }
-                    else if (codigoHttp == (int)HttpStatusCode.BadRequest)
+                    else
                     {
                         foreach (var erro in response.response[0].retorno.mensagens[0].erros)
                         {
@@ -538,7 +538,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     {
                         GravarUnidadesTransmitidas(response.response[0].conteudo, response.JsonRequisicao, usuarioLogado);
                     }
-                    else if (codigoHttp == (int)HttpStatusCode.BadRequest)
+                    else
                     {
                         foreach (var erro in response.response[0].retorno.mensagens[0].erros)
                         {
