@@ -136,9 +136,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                             // Mapped instalments are matched to the registry's list by the
                             // composite id built above; no match yields null and the instalment is
                             // skipped. lstParcelaCercUnidade stays null when the registry returned
-                            // empty content, so Where here needs a non-empty response whenever
-                            // mapeamentos has items.
-                            var parcelaMapeada = lstParcelaCercUnidade.Where(x => x.identificadorUnicoParcelaCerc == registroMapeamento.IdUnicoParcelaCerc).FirstOrDefault();
+                            // empty content, which also yields null here.
+                            var parcelaMapeada = lstParcelaCercUnidade?.Where(x => x.identificadorUnicoParcelaCerc == registroMapeamento.IdUnicoParcelaCerc).FirstOrDefault();
                             var parcelasUAUMatch = parcelasUAU.Where(x => x.IdentificadorUnicoParcelaCerc == registroMapeamento.IdUnicoParcelaCerc).FirstOrDefault();
 
                             if (parcelaMapeada != null && !Equals(registroMapeamento, parcelaMapeada))
@@ -165,19 +164,17 @@ namespace Talledex.UAU.RegistroRecebiveis
                         {
                             var envioParcelas = new List<ParcelaCercDto>();
                             envioParcelas.Add(parcelaCerc);
-                            // The map used is always the first one ever added to mapas in this
-                            // run, not necessarily this instalment's own map, because the list
-                            // only grows.
-                            var retornoTransmitirParcela = AtualizarParcelasCerc(envioParcelas, UAUInfra.ContextoSeguranca.UsuarioUAU, mapas[0], TipoRegistroRecebiveis.RecebimentoTotal);
+                            // The map used is this instalment's own map.
+                            var retornoTransmitirParcela = AtualizarParcelasCerc(envioParcelas, UAUInfra.ContextoSeguranca.UsuarioUAU, registroMapeamento.Mapa, TipoRegistroRecebiveis.RecebimentoTotal);
                             alteracoes.Clear();
 
-                            // Only InternalServerError clears the success flag; other failure
-                            // statuses pass unreported. messagesError is overwritten, so only the
-                            // last such failure's messages are returned.
-                            if (retornoTransmitirParcela.Status == StatusReturn.InternalServerError)
+                            // AtualizarParcelasCerc reports a failed run as NotFound; that clears
+                            // the success flag, and messagesError accumulates the messages of
+                            // every such failure.
+                            if (retornoTransmitirParcela.Status == StatusReturn.NotFound)
                             {
                                 transmitParcelas = false;
-                                messagesError = "Parcelas recebidas: \n" + retornoTransmitirParcela.GetMessages("\n");
+                                messagesError = messagesError + "Parcelas recebidas: \n" + retornoTransmitirParcela.GetMessages("\n");
                             }
                         }
                     }
