@@ -94,9 +94,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                             // bank account, so one entry is expected.
                             int httpCode = a.response[0].retorno.codigoHttp;
                             string jsonStringReq = JsonSerializar<IRequisicaoCerc>(domicilioEnviar, false);
-                            // Only 200 and 201 count as success. A status other than 400 falls
-                            // through without logging or skipping, so the development is still
-                            // compared and may be sent with an empty bank account reference.
+                            // Only 200 and 201 count as success. Any other status is logged and
+                            // the development is skipped.
                             if (httpCode == 201 || httpCode == 200)
                             {
 
@@ -128,6 +127,15 @@ namespace Talledex.UAU.RegistroRecebiveis
                                     // The development is skipped so it is never sent pointing at a
                                     // bank account the registry does not have; resultadoGeral
                                     // records the failure for the caller.
+                                    continue;
+                                }
+                                else
+                                {
+                                    string errors = "Código HTTP " + httpCode + "\n";
+                                    GravarLogRegistroRecebiveis(mapa.ReferenciaExtEmpreendimento, jsonStringReq, a.JsonRequisicao, errors, UAU.Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, Enumeradores.CategoriaRegistroRecebiveis.Domicilio, Enumeradores.StatusRegistroRecebiveis.Falha, Enumeradores.TipoRegistroRecebiveis.Criacao, Enumeradores.IdentificadorRegistroRecebiveis.DomicilioCriacaoFalha);
+                                    GravarLogRegistroRecebiveis(mapa.ReferenciaExtEmpreendimento, jsonStringReq, a.JsonRequisicao, "\nO empreendimento não foi atualizado pois o domicílio bancário vinculado não havia sido transmitido e a transmissão do domicílio falhou.\n", UAU.Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, Enumeradores.CategoriaRegistroRecebiveis.Empreendimento, Enumeradores.StatusRegistroRecebiveis.Falha, Enumeradores.TipoRegistroRecebiveis.Atualizacao, Enumeradores.IdentificadorRegistroRecebiveis.EmpreendimentoAtualizacaoFalha);
+                                    mensagensServico = mensagensServico + "\n O empreendimento de referência externa \"" + mapa.ReferenciaExtEmpreendimento + "\"não foi atualizado pois o domicílio bancário vinculado não havia sido transmitido e a transmissão do domicílio falhou.\n" + "Erros ao transmitir domicílio: \n" + errors;
+                                    resultadoGeral = false;
                                     continue;
                                 }
                             }
@@ -267,7 +275,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                 }
                 else
                 {
-                    mensagensServico = "Nenhum empreendimento atualizável foi encontrado!(Empreendimento)";
+                    mensagensServico = mensagensServico + "Nenhum empreendimento atualizável foi encontrado!(Empreendimento)";
                     listMensagensRetorno.Add(resultadoGeral.ToString());
                     listMensagensRetorno.Add(mensagensServico);
                     return listMensagensRetorno;
@@ -351,13 +359,11 @@ namespace Talledex.UAU.RegistroRecebiveis
                                         dic.Add("dataHabiteSePrevistaPrazo", quadraTorreTransmitido.dataHabiteSePrevistaPrazo);
                                     }
 
-                                    // The registry returns the percentage as a dot-decimal string;
-                                    // the dot is swapped for a comma before Convert.ToDecimal,
-                                    // which uses the current culture, so this comparison assumes a
-                                    // comma-decimal culture. Both sides are then rounded to two
-                                    // places, so "12.345" and a local 12.34 compare as "12,35"
-                                    // against "12,34" and count as a change.
-                                    if ((Convert.ToDecimal(quadraTorreTransmitido.evolucaoObraTotal.Replace(".", ","))).ToString("0.00") != resultadoQuadra.PercentEvolucaoObra.ToString("0.00"))
+                                    // The registry returns the percentage as a dot-decimal string,
+                                    // so it is parsed with the invariant culture. Both sides are
+                                    // then rounded to two places, so "12.345" and a local 12.34
+                                    // compare as 12.35 against 12.34 and count as a change.
+                                    if ((Convert.ToDecimal(quadraTorreTransmitido.evolucaoObraTotal, System.Globalization.CultureInfo.InvariantCulture)).ToString("0.00") != resultadoQuadra.PercentEvolucaoObra.ToString("0.00"))
                                     {
                                         dic.Add("evolucaoObraTotal", quadraTorreTransmitido.evolucaoObraTotal);
                                     }
