@@ -251,9 +251,10 @@ namespace Talledex.UAU.RegistroRecebiveis
 
         private ApiMethodRoute MontarRequisicaoCerc<T>(IRequisicaoCerc dto)
         {
-            // Fetches a new token on every write call; the result is ignored, so on a failed token
-            // request the previous Auth, if any, is still used.
+            // Fetches a new token on every write call; a failed token request stops the call.
             var _tokenAcesso = ObterTokenAcesso();
+            if (!_tokenAcesso)
+                throw new InvalidOperationException("Não foi possível obter o token de acesso.");
             UrlRota = Url + dto.ObterNomeRota().ToLower();
 
             return CreateApiMethodRoute(Api.Client.Core.Enumeradores.TipoMetodo.POST, Api.Client.Core.Enumeradores.TipoContent.JSON, UrlRota);
