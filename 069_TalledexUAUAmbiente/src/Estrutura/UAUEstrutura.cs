@@ -70,8 +70,9 @@ namespace Talledex.UAU.Ambiente.Estrutura
             {
                 string eBaseDirectory = System.AppDomain.CurrentDomain.BaseDirectory;
                 // When running from a "bin" folder, the parent folder is used as the base.
-                if (eBaseDirectory.ToString().EndsWith("\\bin"))
-                    eBaseDirectory = Directory.GetParent(eBaseDirectory).FullName;
+                string eTrimmedDirectory = eBaseDirectory.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar);
+                if (eTrimmedDirectory.EndsWith("\\bin"))
+                    eBaseDirectory = Directory.GetParent(eTrimmedDirectory).FullName;
 
                 //cria um preditor de acesso local de desktop
                ((UAUEstruturaDesktop)this.valueEstruturaBase).SetForcePathUauBd(eBaseDirectory);
