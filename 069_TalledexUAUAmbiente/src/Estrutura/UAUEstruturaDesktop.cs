@@ -101,9 +101,16 @@ namespace Talledex.UAU.Ambiente.Estrutura
                 }
 
                 base.DefinirArquivoUAUSVR();
-                // Only the DBPath entry in UauSvr.ini is updated; the cached folder is kept and
-                // read again on the next access only if it is no longer valid.
+                // The DBPath entry in UauSvr.ini and the cached folder are both updated; the
+                // UauBD.ini reader and the SQL values read from the old file are dropped, so they
+                // are read again from the new folder.
                 base.fileUauSvr.Write(KEY_UAU_BDPath, value, KEY_SEC_UauSvrPathBD);
+                this.PastaArquivoUAUBDValue = value;
+                this.fileUauBd = null;
+                this.SQLDataSourceValue = string.Empty;
+                this.SQLCatalogoValue = string.Empty;
+                this.SQLPassWordValue = string.Empty;
+                this.SQLProviderValue = string.Empty;
             }
         }
 
@@ -234,7 +241,7 @@ namespace Talledex.UAU.Ambiente.Estrutura
                 return;
             }
 
-            if (base.fileUauSvr.KeyExists(KEY_UAU_BDPath, KEY_SEC_UauSvrPathBD))
+            if (base.fileUauSvr != null && base.fileUauSvr.KeyExists(KEY_UAU_BDPath, KEY_SEC_UauSvrPathBD))
             {
                 this.PastaArquivoUAUBDValue = base.fileUauSvr.Read(KEY_UAU_BDPath, KEY_SEC_UauSvrPathBD).Trim();
                 return;
