@@ -35,10 +35,10 @@ namespace Talledex.UAU.Ambiente.Logger
 
         public static string FormatItemLineLog(this UAULoggerType input, string message)
         {
-            // The severity name is padded to the longest enum name so columns line up. Because of
-            // the surrounding spaces, a name of maximum length ends up longer than the pad width.
+            // The severity name is padded to the longest enum name so columns line up. The pad
+            // width includes the two surrounding spaces.
             Int32 length = Enum.GetValues(typeof(UAULoggerType)).Cast<UAULoggerType>().Max(x => x.ToString().Length);
-            return (string.Format(" {0} ", input)).PadRight(length, ' ').FormatItemLineLog(message);
+            return (string.Format(" {0} ", input)).PadRight(length + 2, ' ').FormatItemLineLog(message);
         }
 
         public static string FormatItemLineLog(this string input, string message, string name = null)
@@ -137,9 +137,9 @@ namespace Talledex.UAU.Ambiente.Logger
         }
 
         /// <summary>
-        /// Takes the second stack-trace line and reads the next-to-last ':' field, for example
-        /// "...cs:line 42" gives "line 42", which fails to parse. Returns -1 when there is no trace
-        /// or only one line, and 0 when parsing fails.
+        /// Takes the first stack-trace line and reads the number in the last ':' field, for example
+        /// "...cs:line 42" gives 42. Returns -1 when there is no trace or no ':' field, and 0 when
+        /// parsing fails.
         /// </summary>
         private static int GetLineNumber(this Exception ex)
         {
@@ -148,12 +148,12 @@ namespace Talledex.UAU.Ambiente.Logger
             if (!string.IsNullOrEmpty(eStackTrace))
             {
                 string[] eLines = eStackTrace.Split((Char[])new Char[] { '\n' });
-                if (eLines.Length > 1)
+                if (eLines.Length > 0)
                 {
-                    string[] eLineFinal = eLines[1].Split((Char[])new Char[] { ':' });
+                    string[] eLineFinal = eLines[0].Split((Char[])new Char[] { ':' });
 
                     if (eLineFinal.Length >= 2)
-                        Int32.TryParse(eLineFinal[eLineFinal.Length - 2], out eNumLinha);
+                        Int32.TryParse(eLineFinal[eLineFinal.Length - 1].Trim().Split(' ').Last(), out eNumLinha);
                 }
             }
             return eNumLinha;
