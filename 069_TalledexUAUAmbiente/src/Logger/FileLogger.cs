@@ -20,10 +20,13 @@ namespace Talledex.UAU.Ambiente.Logger
     internal class FileLogger
     {
         private static FileLogger valueFileAccess;
+        private static readonly object lockFileAccess = new object();
         public static FileLogger FileAccess
         {
             get
             {
+                lock (FileLogger.lockFileAccess)
+                {
                 if (FileLogger.valueFileAccess == null)
                 {
                     // The base name includes the process id, so concurrent processes never share a
@@ -34,6 +37,7 @@ namespace Talledex.UAU.Ambiente.Logger
                     FileLogger.valueFileAccess = new FileLogger(31457280);// 30MB
                 }
                 return FileLogger.valueFileAccess;
+                }
             }
         }
 
@@ -159,9 +163,9 @@ namespace Talledex.UAU.Ambiente.Logger
         }
 
         //Metodo sincrono chamaod o assincrono
-        public async void Log(string message)
+        public void Log(string message)
         {
-            await this.LogAsync(message);
+            Task.Run(() => this.LogAsync(message)).GetAwaiter().GetResult();
         }
 
         //Metodo assincrono chamado
