@@ -57,9 +57,9 @@ namespace Talledex.UAU.Ambiente.Logger
         {
             lock (workers)
             {
-                // Finds the worker by the id that DoWork stores in Result, because the sender is
-                // not used here.
-                Int32 workerFix = workers.FindIndex(x => x.Id == (long)e.Result);
+                // Finds the worker by the sender, because reading Result rethrows any error raised
+                // in DoWork.
+                Int32 workerFix = workers.FindIndex(x => x.Id == ((UAUBackgroundWorker)sender).Id);
                 if (workerFix > -1)
                 {
                     var data = workers[workerFix];
@@ -116,8 +116,8 @@ namespace Talledex.UAU.Ambiente.Logger
             }
             finally
             {
-                // Set in finally so completion can always remove and dispose the worker. If
-                // formatting throws, reading Result in the completed handler rethrows that error.
+                // Set in finally so the id is always stored. If formatting throws, reading Result
+                // rethrows that error.
                 e.Result = Argument.Item1;
             }
         }
