@@ -143,7 +143,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
             // The guard returns false when there are no links and no custom query. A constant with
             // links but no query still returns false at the end, although the dictionary is
             // filled.
-            if ((chavesVinculos == null && personalizado == null) ||
+            if ((chavesVinculos == null || personalizado == null) ||
                 (chavesVinculos.Length == 0 && !possuiConsulta))
             {
                 return false;
@@ -263,7 +263,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
 
             IDTOConfiguracaoDefinicao personalizado = this.ConsultarConfiguracaoDefinicaoConsulta(constGeral);
             bool possuiConsulta = !string.IsNullOrEmpty(personalizado.ConfigGridDefinicao.Consulta_avd);
-            if ((chavesVinculos == null && personalizado == null) ||
+            if ((chavesVinculos == null || personalizado == null) ||
                 (chavesVinculos.Length == 0 && string.IsNullOrEmpty(personalizado.ConfigGridDefinicao.ColunasBd_avd)))
             {
                 // Empty results are cached as well. A constant with no links and no custom columns
