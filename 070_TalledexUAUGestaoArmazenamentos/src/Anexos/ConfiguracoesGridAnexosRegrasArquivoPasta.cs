@@ -379,8 +379,8 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
             }
 
             // Stored items are joined by a single separator char, and every tag is two chars long.
-            // A cut is made only where a closing tag, the separator and an opening tag meet. A
-            // separator typed inside custom text is therefore not taken as a boundary.
+            // A cut is made where a closing tag, the separator and an opening tag meet, or where
+            // the separator is followed by an index tag, which starts every stored item.
             var regrasDireita = new[]
             {
                 String.Format("{0}{1}{2}", TagCategoriaFechamento, separador, TagChaveAbertura),
@@ -417,6 +417,13 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
                     {
                         regrasIndex = entrada.IndexOf(regra);
                     }
+                }
+
+                // A separator followed by an index tag is also a boundary, even after a suffix.
+                var posSeparadorIndex = entrada.IndexOf(String.Format("{0}{1}", separador, TagIndexAbertura));
+                if (posSeparadorIndex > 1 && posSeparadorIndex - 2 < regrasIndex)
+                {
+                    regrasIndex = posSeparadorIndex - 2;
                 }
 
                 //Adiciona na lista o separador mais próximo possível do inicio
