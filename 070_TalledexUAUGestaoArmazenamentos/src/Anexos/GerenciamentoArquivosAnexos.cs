@@ -75,6 +75,10 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
         {
             // Only the constructing thread's user is reset. Other threads keep theirs until they
             // call Dispose.
+            if (valueUsuarioRede != null)
+            {
+                valueUsuarioRede.Dispose();
+            }
             valueUsuarioRede = null;
 
             // Cria um dicionario para ser ultilizado quando implementado integrações que possam ser usadas simultaneamente.
@@ -870,14 +874,14 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
                         arquivo.MensagensPendencias = new string[0];
 
                         //Remove o arquivo do Disco/Cloud aws.
-                        if (this.usuarioRede.ExisteUsuarioCadastrado())
+                        if (!arquivoIncluso && this.usuarioRede.ExisteUsuarioCadastrado())
                         {
                             using (this.usuarioRede.AmbienteUsuarioExterno())
                             {
                                 integracao.ExcluirArquivo(arquivo, out mensagem);
                             }
                         }
-                        else
+                        else if (!arquivoIncluso)
                         {
                             integracao.ExcluirArquivo(arquivo, out mensagem);
                         }
@@ -997,7 +1001,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
             }
             else
             {
-                IConfiguracoesBase configUso = ConfiguracoesFactory.CreateConfiguracaoBasePorOrigemConsultada(arquivo.Origem_arq);
+                IConfiguracoesBase configUso = this.IntegracaoOrigem(arquivo.Origem_arq);
                 IDTOConfiguracaoUsoBaseAnexos config = this.ObterConfiguracoesUsoAnexos();
 
                 DTOArquivoVinculadoConfig configGrid = this.configuracoesGrid.ConsultarConfiguracao<DTOArquivoVinculadoConfig>(arquivo.Identificador_arq);
@@ -1814,7 +1818,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
             {
                 using (MemoryStream zipStream = new MemoryStream())
                 {
-                    gerenciamento = FabricaServicos.CriarInstanciaObjeto<IGerenciamentoArquivosAnexos>();
+                    gerenciamento = this;
 
                     if (arquivos == null)
                     {
