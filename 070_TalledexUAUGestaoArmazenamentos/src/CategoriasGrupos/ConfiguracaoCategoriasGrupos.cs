@@ -91,9 +91,8 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
         /// <returns></returns>
         public IArquivoCategoria[] ConsultarVinculosDoGrupo(int codigo)
         {
-            // Also called from ExcluirArquivoCategoriaGrupos, so this permission check runs again
-            // there, and a user without query permission sees no links, which lets the delete go
-            // ahead.
+            // A user without query permission sees no links here; ExcluirArquivoCategoriaGrupos
+            // queries the links through the service directly.
             var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Consulta);
             if (isValid)
                 using (IUauSqlUnitOfWork uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
@@ -185,8 +184,8 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
                     if (categoria.Num_arc > 0)
                     {
                         var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Alterar);
-                        // Because Commit sits in finally, an early return on denial still commits,
-                        // and so does an exception thrown by the service.
+                        // Commit runs only after the service call succeeds; an early return on denial
+                        // or an exception leaves the transaction uncommitted.
                         if (!isValid)
                             return;
                         gestao.AlterarArquivoCategoria(categoria);
@@ -200,10 +199,11 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
                         // saved again as an update.
                         categoria.Num_arc = gestao.InserirArquivoCategoria(categoria);
                     }
-                }
-                finally
-                {
                     uow.Commit();
+                }
+                catch (System.Exception)
+                {
+                    throw;
                 }
 
             }
@@ -248,7 +248,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
 
                     // A group still linked to categories or linked-file configurations is refused,
                     // and its code and name go into the message.
-                    var vinculos = ConsultarVinculosDoGrupo(codigo);
+                    var vinculos = gestao.ConsultarVinculosGrupo(codigo).ToArray();
                     if (vinculos != null && vinculos.Length > 0)
                     {
                         resulta.AddResultValid(false);
@@ -259,13 +259,14 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
 
                     gestao.ExcluirArquivoCategoriaGrupos(codigo);
                     resulta.AddResultValid(true);
+                    uow.Commit();
                     return resulta;
                 }
-                finally
+                catch (System.Exception)
                 {
-                    // Commit runs in finally, so it runs on every return path, including refusals
-                    // and exceptions.
-                    uow.Commit();
+                    // Commit runs only after the delete succeeds; refusals and exceptions leave the
+                    // transaction uncommitted.
+                    throw;
                 }
             }
         }
