@@ -79,7 +79,10 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
                 // null, which ExisteConfiguracaoAWSS3 turns into a ValidException.
                 if ((valueServiceAWS3 == null && (!string.IsNullOrEmpty(this.AWSKey) && !string.IsNullOrEmpty(this.AWSSecret))) ||
                     (valueServiceAWS3 != null && ((StorageService.Usuario != this.AWSKey || StorageService.Senha != this.AWSSecret))))
+                {
+                    if (valueServiceAWS3 != null) valueServiceAWS3.Dispose();
                     valueServiceAWS3 = new StorageService(this);
+                }
 
                 return valueServiceAWS3;
             }
@@ -488,10 +491,9 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
                 var repositorio = unitOfWork.NewService<IGestaoAnexosService>();
                 unitOfWork.Begin();
 
-                // An existing integration is only updated when its description differs from the
-                // default. An unchanged one is not rewritten, and only its settings rows are saved
-                // below.
-                if (this.IntegracaoId > 0 && this.IntegracaoConfig.Descr_int != TAG_descricaoDefault)
+                // An existing integration is always updated, with its description reset to the
+                // default, and its settings rows are saved below.
+                if (this.IntegracaoId > 0)
                 {
                     this.IntegracaoConfig.Descr_int = TAG_descricaoDefault;
                     this.IntegracaoConfig.UsrAlt_int = Talledex.UAU.Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU;
@@ -674,9 +676,10 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
 
                 int cont = 1;
                 // A counter is appended until the name is free: "0-Doc-1A(1).pdf", then "(2)", and
-                // so on. Each test calls S3, and the check is made on the bare name, without the
-                // folder.
-                while (VerificaSeArquivoExiste(nomeNovoArquivo))
+                // so on. Each test calls S3, and the check is made in the target folder. The
+                // leading separators are dropped, as the upload drops them from the key.
+                var pastaDestino = arquivo.Caminho_arq.Substring(0, arquivo.Caminho_arq.Length - pastaArquivoUpper.Length).TrimStart('\\', '/');
+                while (VerificaSeArquivoExiste(pastaDestino + nomeNovoArquivo))
                 {
                     nomeNovoArquivo = $"{arquivo.Num_arq}{'-'}{idParaNomearArquivo}({cont}).{extensaoArquivo}";
                     cont++;
