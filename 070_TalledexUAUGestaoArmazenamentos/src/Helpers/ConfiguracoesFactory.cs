@@ -50,7 +50,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
             // build does not know, so creation stops here.
             if (integracaoArmazenamento == null)
             {
-                throw new ArgumentNullException(string.Format("O valor de Origem_arq = {0}, vindo da tabela ArquivoVinculado não está na lista de integrações do sistema.", origem_arq));
+                throw new ArgumentNullException(nameof(origem_arq), string.Format("O valor de Origem_arq = {0}, vindo da tabela ArquivoVinculado não está na lista de integrações do sistema.", origem_arq));
             }
             else
             {
