@@ -145,9 +145,8 @@ namespace Talledex.UAU.ContratosVendas.AppServices.ContasRecebidas
                 e.AcresNConf = Convert.ToDecimal(x.VlAcres_Rec);
                 e.Cobranca = x.StatusCobranca_vrec;
                 e.CobrarImposto = x.CobrarImposto_Rec;
-                // Decimal.Parse throws ArgumentNullException on null, while the Convert.ToDecimal
-                // calls around it give 0.
-                e.CorrecaoConf = Decimal.Parse(x.VlCorrecaoConf_Rec);
+                // Like the Convert.ToDecimal calls around it, a null value gives 0.
+                e.CorrecaoConf = Convert.ToDecimal(x.VlCorrecaoConf_Rec);
                 e.JurosNConf = Convert.ToDecimal(x.VlJurosParc_Rec);
                 e.MultaConf = Convert.ToDecimal(x.VlMultaConf_Rec);
                 e.TotJurosAtraso = Convert.ToDecimal(x.TotJuros);
