@@ -41,8 +41,9 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 		/// <summary>
-		/// Two instances count as equal only when their hash codes match. A null or a
-		/// non-IArquivoCategoria object is never equal.
+		/// Two ArquivoCategoria instances count as equal only when all their fields match; other
+		/// implementations are compared by hash code. A null or a non-IArquivoCategoria object is
+		/// never equal.
 		/// </summary>
 		public bool Equals(IArquivoCategoria other)
 		{
@@ -51,6 +52,11 @@ namespace Talledex.UAU.Dal.Entity.Models
 				return false;
 			}
 				
+			var o = other as ArquivoCategoria;
+			if (o != null)
+			{
+				return Num_arc == o.Num_arc && string.Equals(Nome_arc, o.Nome_arc) && NumGru_arc == o.NumGru_arc;
+			}
 			return this.GetHashCode() == other.GetHashCode();
 		}
 	
