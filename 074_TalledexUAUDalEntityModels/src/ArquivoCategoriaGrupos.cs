@@ -56,7 +56,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 		{
 			StringBuilder pStr = new StringBuilder();
 			pStr.Append ("{")
-				.AppendFormat("\"Num_int\":{0}", Num_acg)
+				.AppendFormat("\"Num_int\":{0},", Num_acg)
 				.AppendFormat("\"Nome_int\":\"{0}\"", Nome_acg)
 				.Append ("}");
 			return pStr.ToString ();
