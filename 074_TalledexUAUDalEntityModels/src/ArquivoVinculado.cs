@@ -52,7 +52,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 		/// <summary>
-		/// Relies on the hash alone, so equality follows every field folded above.
+		/// Compares every field folded above, so equality follows all of them.
 		/// </summary>
 		public bool Equals(IArquivoVinculado other)
 		{
@@ -61,26 +61,27 @@ namespace Talledex.UAU.Dal.Entity.Models
 				return false;
 			}
 				
-			return this.GetHashCode() == other.GetHashCode();
+			return Num_arq == other.Num_arq && Identificador_arq == other.Identificador_arq && Empresa_arq == other.Empresa_arq
+				&& Caminho_arq == other.Caminho_arq && UsrCad_arq == other.UsrCad_arq && DataCad_arq == other.DataCad_arq
+				&& Origem_arq == other.Origem_arq && NumArc_arq == other.NumArc_arq && Compactado_arq == other.Compactado_arq;
 		}
 	
 		/// <summary>
-		/// Labels are positional and do not match the properties. DataAlt_int appears twice, for
-		/// Origem_arq and NumArc_arq.
+		/// Labels are positional and do not match the properties, except NumArc_arq.
 		/// </summary>
 		public override string ToString ()
 		{
 			StringBuilder pStr = new StringBuilder();
 			pStr.Append ("{")
 				.AppendFormat("\"Num_int\":{0}", Num_arq)
-				.AppendFormat("\"Nome_int\":\"{0}\"", Identificador_arq)
-				.AppendFormat("\"Descr_int\":{0}", Empresa_arq)
-				.AppendFormat("\"UsrCad_int\":\"{0}\"", Caminho_arq)
-				.AppendFormat("\"DataCad_int\":\"{0}\"", UsrCad_arq)
-				.AppendFormat("\"UsrAlt_int\":\"{0}\"", DataCad_arq)
-				.AppendFormat("\"DataAlt_int\":{0}", Origem_arq)
-				.AppendFormat("\"DataAlt_int\":{0}", NumArc_arq)
-				.AppendFormat("\"Ativo_int\":{0}", Compactado_arq.ToString())
+				.AppendFormat(",\"Nome_int\":\"{0}\"", Identificador_arq)
+				.AppendFormat(",\"Descr_int\":{0}", Empresa_arq)
+				.AppendFormat(",\"UsrCad_int\":\"{0}\"", Caminho_arq)
+				.AppendFormat(",\"DataCad_int\":\"{0}\"", UsrCad_arq)
+				.AppendFormat(",\"UsrAlt_int\":\"{0}\"", DataCad_arq)
+				.AppendFormat(",\"DataAlt_int\":{0}", Origem_arq)
+				.AppendFormat(",\"NumArc_arq\":{0}", NumArc_arq)
+				.AppendFormat(",\"Ativo_int\":{0}", Compactado_arq.ToString())
 				.Append ("}");
 			return pStr.ToString ();
 		}
