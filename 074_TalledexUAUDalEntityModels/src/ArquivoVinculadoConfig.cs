@@ -70,10 +70,10 @@ namespace Talledex.UAU.Dal.Entity.Models
 			StringBuilder pStr = new StringBuilder();
 			pStr.Append ("{")
 				.AppendFormat("\"Num_int\":{0}", Num_avc)
-				.AppendFormat("\"Nome_int\":\"{0}\"", ChavePasta_avc)
-				.AppendFormat("\"Descr_int\":\"{0}\"", ChaveArquivo_avc)
-				.AppendFormat("\"UsrCad_int\":{0}", NumAcg_avc)
-				.AppendFormat("\"DataCad_int\":\"{0}\"", Identificador_avc)
+				.AppendFormat(",\"Nome_int\":\"{0}\"", ChavePasta_avc)
+				.AppendFormat(",\"Descr_int\":\"{0}\"", ChaveArquivo_avc)
+				.AppendFormat(",\"UsrCad_int\":{0}", NumAcg_avc)
+				.AppendFormat(",\"DataCad_int\":\"{0}\"", Identificador_avc)
 				.Append ("}");
 			return pStr.ToString ();
 		}
