@@ -15,7 +15,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         /// <summary>
         /// The key is a string, so the caller must supply a value before an insert.
         /// </summary>
-        [Key]
+        [ExplicitKey]
         [DataMember(Name = "Codigo_cger")]
         public string Codigo_cger { get; set; }
 
