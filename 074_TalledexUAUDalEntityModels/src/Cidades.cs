@@ -102,6 +102,6 @@ namespace Talledex.UAU.Dal.Entity.Models
                 .Hash(this.CodMunicipio_cid)
                 .Hash(this.AtInat_cid)
                 .Hash(this.CodSIAF_cid)
-                .Hash(this.CodSIAF_cid);
+                .Hash(this.CodigoDNE_cid);
     }
 }
