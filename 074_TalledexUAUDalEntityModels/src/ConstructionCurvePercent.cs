@@ -90,12 +90,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             // decimal separator come from the current culture.
             rep.Append("{")
                 .AppendFormat("\"Id_cop\":{0}", Id_cop)
-                .AppendFormat("\"Empresa_cop\":{0}", Empresa_cop)
-                .AppendFormat("\"Obra_cop\":\"{0}\"", Obra_cop)
-                .AppendFormat("\"Mes_cop\":\"{0}\"", Mes_cop.ToString("MM/yyyy"))
-                .AppendFormat("\"Percent_cop\":\"{0}\"", Percent_cop.ToString("F6"))
-                .AppendFormat("\"DataCad_cop\":\"{0}\"", DataCad_cop.ToString("dd/MM/yyyy"))
-                .AppendFormat("\"UsrCad_cop\":{0}", UsrCad_cop)
+                .AppendFormat(",\"Empresa_cop\":{0}", Empresa_cop)
+                .AppendFormat(",\"Obra_cop\":\"{0}\"", Obra_cop)
+                .AppendFormat(",\"Mes_cop\":\"{0}\"", Mes_cop.ToString("MM/yyyy"))
+                .AppendFormat(",\"Percent_cop\":\"{0}\"", Percent_cop.ToString("F6"))
+                .AppendFormat(",\"DataCad_cop\":\"{0}\"", DataCad_cop.ToString("dd/MM/yyyy"))
+                .AppendFormat(",\"UsrCad_cop\":{0}", UsrCad_cop)
                 .Append("}");
             // A null Obra_cop or UsrCad_cop is written as empty text, not as null.
             return rep.ToString();
