@@ -102,7 +102,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                 .AppendFormat("\"Mes_coph\":\"{0}\"", Mes_coph.ToString("MM/yyyy"))
                 .AppendFormat("\"Percent_coph\":\"{0}\"", Percent_coph.ToString("F6"))
                 .AppendFormat("\"DataCad_coph\":\"{0}\"", DataCad_coph.ToString("dd/MM/yyyy"))
-                .AppendFormat("\"UsrCad_coph\":{0}", UsrCad_coph)
+                .AppendFormat("\"UsrCad_coph\":\"{0}\"", UsrCad_coph)
                 .Append("}");
             // Null text fields come out empty, so a missing UsrCad_coph cannot be told apart from
             // an empty one.
