@@ -253,8 +253,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public int? NumMdrPreferencial_prc { get; set; }
 
         /// <summary>
-        /// Every property is folded into the hash, and Equals relies on it. A property added to the
-        /// class must also be added here, or two records that differ only in it will compare equal.
+        /// Every property is folded into the hash. A property added to the class must also be added
+        /// here and to Equals.
         /// Because all the fields are mutable, changing any property after the record is placed in
         /// a hashed set or used as a dictionary key changes its hash, and it will no longer be
         /// found there.
@@ -338,9 +338,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IContasReceberHist);
 
         /// <summary>
-        /// Equality is decided only by comparing hash codes. Records whose fields hash alike are
-        /// treated as the same row, including an instance of another IContasReceberHist
-        /// implementation whose GetHashCode matches.
+        /// Equality compares every property of another ContasReceberHist. An instance of another
+        /// IContasReceberHist implementation compares unequal.
         /// </summary>
         public bool Equals(IContasReceberHist other)
         {
@@ -349,7 +348,35 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            if (!(other is ContasReceberHist o))
+                return false;
+
+            return NumVhist_prc == o.NumVhist_prc && NumParc_Prc == o.NumParc_Prc && Tipo_Prc == o.Tipo_Prc
+                && NumParcGer_Prc == o.NumParcGer_Prc && Empresa_prc == o.Empresa_prc && Obra_Prc == o.Obra_Prc
+                && NumVend_prc == o.NumVend_prc && Data_Prc == o.Data_Prc && Valor_Prc == o.Valor_Prc
+                && Status_Prc == o.Status_Prc && EmBanco_Prc == o.EmBanco_Prc && Origem_Prc == o.Origem_Prc
+                && Cliente_Prc == o.Cliente_Prc && DataPror_Prc == o.DataPror_Prc && JurosParc_Prc == o.JurosParc_Prc
+                && ComoParc_Prc == o.ComoParc_Prc && IdxReaj_Prc == o.IdxReaj_Prc && AmortParc_Prc == o.AmortParc_Prc
+                && BegEndParc_Prc == o.BegEndParc_Prc && DtIdxParc_Prc == o.DtIdxParc_Prc && DtJurParc_Prc == o.DtJurParc_Prc
+                && Cap_Prc == o.Cap_Prc && TotParc_Prc == o.TotParc_Prc && DtParc_Prc == o.DtParc_Prc
+                && ValorResiduo_Prc == o.ValorResiduo_Prc && GrupoIdx_Prc == o.GrupoIdx_Prc && GrupoParc_Prc == o.GrupoParc_Prc
+                && StatusCbr_Prc == o.StatusCbr_Prc && CapCorrecaoAtr_Prc == o.CapCorrecaoAtr_Prc && CapJuros_Prc == o.CapJuros_Prc
+                && CapCorrecao_Prc == o.CapCorrecao_Prc && CapMulta_Prc == o.CapMulta_Prc && CapJurosAtr_Prc == o.CapJurosAtr_Prc
+                && CapAcrescimo_Prc == o.CapAcrescimo_Prc && CapDesconto_Prc == o.CapDesconto_Prc && Anexos_Prc == o.Anexos_Prc
+                && CapDescontoAntec_Prc == o.CapDescontoAntec_Prc && CapTaxaBol_prc == o.CapTaxaBol_prc && ValorTaxaBol_prc == o.ValorTaxaBol_prc
+                && NumCtp_prc == o.NumCtp_prc && OrigemCusta_prc == o.OrigemCusta_prc && CobrarMulta_prc == o.CobrarMulta_prc
+                && CobrarJurosAtr_prc == o.CobrarJurosAtr_prc && CobrarTxAdm_prc == o.CobrarTxAdm_prc && CobrarImposto_prc == o.CobrarImposto_prc
+                && CobrarCorrecao_prc == o.CobrarCorrecao_prc && CobrarCPMF_prc == o.CobrarCPMF_prc && RepassarLocador_prc == o.RepassarLocador_prc
+                && ValDescontoCusta_prc == o.ValDescontoCusta_prc && CapDescontoCusta_prc == o.CapDescontoCusta_prc
+                && ValDescontoImposto_prc == o.ValDescontoImposto_prc && TotParcGrupo_prc == o.TotParcGrupo_prc && DataCad_Prc == o.DataCad_Prc
+                && DtJurosComJuros_Prc == o.DtJurosComJuros_Prc && Obs_Prc == o.Obs_Prc && DataIniPeriodoAluguel_prc == o.DataIniPeriodoAluguel_prc
+                && CapRepasse_Prc == o.CapRepasse_Prc && NumeroBanco_prc == o.NumeroBanco_prc && ContaBanco_prc == o.ContaBanco_prc
+                && NumPcb_prc == o.NumPcb_prc && DataSegJuros_prc == o.DataSegJuros_prc && PorcSegJuros_prc == o.PorcSegJuros_prc
+                && CarenciaAtraso_prc == o.CarenciaAtraso_prc && CarenciaAtrasoCorrecao_prc == o.CarenciaAtrasoCorrecao_prc
+                && CobrarJurosProRata_prc == o.CobrarJurosProRata_prc && TipoSeguro_prc == o.TipoSeguro_prc
+                && CobrarJurosProRataPrimeiroMes_prc == o.CobrarJurosProRataPrimeiroMes_prc
+                && CapDescontoCondicional_prc == o.CapDescontoCondicional_prc && Renegociada_prc == o.Renegociada_prc
+                && NumMdrPreferencial_prc == o.NumMdrPreferencial_prc;
         }
     }
 }
