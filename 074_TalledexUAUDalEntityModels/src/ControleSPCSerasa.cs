@@ -19,22 +19,22 @@ namespace Talledex.UAU.Dal.Entity.Models {
         /// Key column. It is part of the hash, so two rows with the same data but different ids are
         /// unequal.
         /// </summary>
-        [Key] public Int32    Id_cspc { get; set; }
-        public Int16  Empresa_cspc { get; set; }
-        public String Obra_cspc { get; set; }
-        public Int32  NumVen_cspc { get; set; }
-        public String TipoPar_cspc { get; set; }
-        public Int32  NumParc_cspc { get; set; }
-        public Int32  NumParcGer_cspc { get; set; }
-        public Decimal ValParc_cspc { get; set; }
+        [Key] [DataMember] public Int32    Id_cspc { get; set; }
+        [DataMember] public Int16  Empresa_cspc { get; set; }
+        [DataMember] public String Obra_cspc { get; set; }
+        [DataMember] public Int32  NumVen_cspc { get; set; }
+        [DataMember] public String TipoPar_cspc { get; set; }
+        [DataMember] public Int32  NumParc_cspc { get; set; }
+        [DataMember] public Int32  NumParcGer_cspc { get; set; }
+        [DataMember] public Decimal ValParc_cspc { get; set; }
         /// <summary>
         /// NumInt_cspc and Status_cspc are Byte columns, limited to 0 to 255.
         /// </summary>
-        public Byte   NumInt_cspc { get; set; }
-        public Byte   Status_cspc { get; set; }
-        public Int32  IdRegra_cspc { get; set; }
-        public String UsrCad_cspc { get; set; }
-        public DateTime DataCad_cspc { get; set; }
+        [DataMember] public Byte   NumInt_cspc { get; set; }
+        [DataMember] public Byte   Status_cspc { get; set; }
+        [DataMember] public Int32  IdRegra_cspc { get; set; }
+        [DataMember] public String UsrCad_cspc { get; set; }
+        [DataMember] public DateTime DataCad_cspc { get; set; }
         /// <summary>
         /// Null is never equal. Otherwise equality is a match of whole-record hashes, and the
         /// argument must implement IDataBase for the cast.
@@ -48,6 +48,8 @@ namespace Talledex.UAU.Dal.Entity.Models {
 
             return GetHashCode() == ((IDataBase)other).GetHashCode();
         }
+        public override Boolean Equals(Object obj)
+            => Equals(obj as IControleSPCSerasa);
         /// <summary>
         /// Lists all thirteen properties. A new column must be added here as well, or it will not
         /// affect equality.
