@@ -54,7 +54,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IEnvelopesDocs other) => other is null ? false : other.GetHashCode() == this.GetHashCode();
 
         /// <summary>
-        /// Pairs print without commas and strings are not escaped, so the text cannot be read back
+        /// Strings are not escaped, so the text cannot always be read back
         /// as JSON.
         /// </summary>
         public override string ToString()
@@ -62,11 +62,11 @@ namespace Talledex.UAU.Dal.Entity.Models
             var sb = new StringBuilder();
             sb.Append("{")
                 .AppendFormat("\"Num_envd\":{0}", Num_envd)
-                .AppendFormat("\"NumEnv_envd\":{0}", NumEnv_envd)
-                .AppendFormat("\"Nome_envd\":\"{0}\"", Nome_envd)
-                .AppendFormat("\"Extensao_envd\":\"{0}\"", Extensao_envd)
-                .AppendFormat("\"Ordem_envd\":{0}", Ordem_envd)
-                .AppendFormat("\"ParametroExterno_envd\":\"{0}\"", ParametroExterno_envd)
+                .AppendFormat(",\"NumEnv_envd\":{0}", NumEnv_envd)
+                .AppendFormat(",\"Nome_envd\":\"{0}\"", Nome_envd)
+                .AppendFormat(",\"Extensao_envd\":\"{0}\"", Extensao_envd)
+                .AppendFormat(",\"Ordem_envd\":{0}", Ordem_envd)
+                .AppendFormat(",\"ParametroExterno_envd\":\"{0}\"", ParametroExterno_envd)
             .Append("}");
 
             return sb.ToString();
