@@ -51,7 +51,8 @@ namespace Talledex.UAU.Dal.Entity.Models
       hashCode = hashCode.Hash(UsuarioAcao_ei);
       hashCode = hashCode.Hash(DataAcao_ei);
       hashCode = hashCode.Hash(DadosEnvio_ei);
-      // OrigemEnvio_ei is not hashed, so two sends differing only in origin compare equal.
+      // OrigemEnvio_ei is hashed, so two sends differing only in origin compare unequal.
+      hashCode = hashCode.Hash(OrigemEnvio_ei);
       hashCode = hashCode.Hash(DestinoEnvio_ei);
       return hashCode;
     }
