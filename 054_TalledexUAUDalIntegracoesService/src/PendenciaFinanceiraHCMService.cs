@@ -524,21 +524,25 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
     {
       bool flag = false;
       string sql1 = string.Empty;
+      int paginas = (int) Math.Ceiling((double) itens.Count<int>() / (double) this.ItensPagina);
       if (!apenasPendencia)
       {
         sql1 = "select top(1) 1 from PendenciaFinanceiraHCMRateio WHERE NumPfh_pfhr in @itens and Status_pfhr = 2";
-        flag = ((IEnumerable<object>) this.UAUConnection.Query(sql1, (object) new
-        {
-          itens = itens
-        }, this.UAUTransaction, true, new int?(), new CommandType?())).Any<object>();
+        for (int index = 0; index < paginas && !flag; ++index)
+          flag = ((IEnumerable<object>) this.UAUConnection.Query(sql1, (object) new
+          {
+            itens = itens.Skip<int>(index * this.ItensPagina).Take<int>(this.ItensPagina)
+          }, this.UAUTransaction, true, new int?(), new CommandType?())).Any<object>();
         if (flag)
           return flag;
       }
       string sql2 = "select top(1) 1 from PendenciaFinanceiraHCM WHERE Num_pfh in @itens and Status_pfh = 2";
-      return ((IEnumerable<object>) this.UAUConnection.Query(sql2, (object) new
-      {
-        itens = itens
-      }, this.UAUTransaction, true, new int?(), new CommandType?())).Any<object>();
+      for (int index = 0; index < paginas && !flag; ++index)
+        flag = ((IEnumerable<object>) this.UAUConnection.Query(sql2, (object) new
+        {
+          itens = itens.Skip<int>(index * this.ItensPagina).Take<int>(this.ItensPagina)
+        }, this.UAUTransaction, true, new int?(), new CommandType?())).Any<object>();
+      return flag;
     }
 
     public IEnumerable<IPendenciaFinanceiraHCM> ObtenhaPendInListFinanceiraNaoProcessadas(
