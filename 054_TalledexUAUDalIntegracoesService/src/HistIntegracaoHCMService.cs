@@ -57,7 +57,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
         public IHistIntegracaoHCM ObtemInstanciaItem() => new HistIntegracaoHCM();
 
         #region Métodos específicos do IHistIntegracaoHCMService
-        public IEnumerable<IHistIntegracaoHCM> Listar() => SelectAll<IHistIntegracaoHCM>();
+        public IEnumerable<IHistIntegracaoHCM> Listar() => SelectAll<HistIntegracaoHCM>();
 
         public IEnumerable<IHistIntegracaoHCMDto> ListarComFiltroTela(int? empresa, byte? enumTipoIntegracao, byte? enumStatus,
                                                                        DateTime dataInicio, DateTime dataFim, string usuarioLogado) {
