@@ -10,7 +10,7 @@ namespace Talledex.UAU.Dal.Interfaces.Entity
     [Table("InsumosGeral")]
     public interface IInsumosGeral : IDataBase
     {
-        [Key]
+        [ExplicitKey]
         string Cod_ins { get; set; }
 
         string Descr_ins { get; set; }

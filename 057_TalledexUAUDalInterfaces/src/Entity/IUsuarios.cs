@@ -9,7 +9,7 @@ namespace Talledex.UAU.Dal.Interfaces.Entity
     [Table("Usuarios")]
     public interface IUsuarios : IDataBase
     {
-        [Key]
+        [ExplicitKey]
         string Login_usr { get; set; }
         string Nome_usr { get; set; }
         /// <summary>
