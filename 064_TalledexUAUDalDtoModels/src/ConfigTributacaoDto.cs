@@ -18,7 +18,8 @@ namespace Talledex.UAU.Dal.Dto.Models
         public bool Equals(IConfigTributacaoDto other)
         {
             // Descricao_cspc uses string ==, so two null descriptions count as equal.
-            return this.Num_cspc == other.Num_cspc &&
+            return other != null &&
+               this.Num_cspc == other.Num_cspc &&
                this.Descricao_cspc == other.Descricao_cspc &&
                this.EmpresaEscr_cspc == other.EmpresaEscr_cspc &&
                this.Tributacao_cspc == other.Tributacao_cspc;

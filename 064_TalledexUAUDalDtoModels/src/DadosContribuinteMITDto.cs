@@ -31,7 +31,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// </summary>
         public bool Equals(IDadosContribuinteMITDto other)
         {
-            return (
+            return other != null && (
             Codigo_emp == other.Codigo_emp &
             CGC_emp == other.CGC_emp &
             Cod_pes == other.Cod_pes &

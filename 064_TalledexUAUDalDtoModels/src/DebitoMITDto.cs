@@ -33,7 +33,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// </summary>
         public bool Equals(IDebitoMITDto other)
         {
-            return (
+            return other != null && (
             CodPgto_tri == other.CodPgto_tri &
             CodPgtoVariacao_tri == other.CodPgtoVariacao_tri &
             Periodicidade_tri == other.Periodicidade_tri &

@@ -12,10 +12,10 @@ namespace Talledex.UAU.Dal.Dto.Models.C
     public class ClassificacaoTributariaDTO : System.IEquatable<IClassificacaoTributariaDTO>, IClassificacaoTributariaDTO, IDataBase
     {
         /// <summary>
-        /// Equals throws NullReferenceException when other is null.
+        /// Equals returns false when other is null.
         /// </summary>
         public bool Equals(IClassificacaoTributariaDTO other)
-            => Num_ct == other.Num_ct && NumST_ct == other.NumST_ct && Codigo_ct == other.Codigo_ct && Descricao_ct == other.Descricao_ct && Atinat_ct == other.Atinat_ct && UsrCad_ct == other.UsrCad_ct && DataCad_ct == other.DataCad_ct;
+            => other != null && Num_ct == other.Num_ct && NumST_ct == other.NumST_ct && Codigo_ct == other.Codigo_ct && Descricao_ct == other.Descricao_ct && Atinat_ct == other.Atinat_ct && UsrCad_ct == other.UsrCad_ct && DataCad_ct == other.DataCad_ct;
 
         /// <summary>
         /// The hash treats a null string field as zero. XOR lets identical field hashes cancel each

@@ -19,11 +19,10 @@ namespace Talledex.UAU.Dal.Dto.Models.S
         public DateTime DataCad_st { get; set; }
 
         /// <summary>
-        /// A null other throws NullReferenceException rather than returning false. Strings are
-        /// compared by value with the == operator.
+        /// A null other returns false. Strings are compared by value with the == operator.
         /// </summary>
         public bool Equals(ISituacaoTributariaDTO other)
-            => Num_st == other.Num_st && Codigo_st == other.Codigo_st && Descricao_st == other.Descricao_st && Tipo_st == other.Tipo_st && Atinat_st == other.Atinat_st && UsrCad_st == other.UsrCad_st && DataCad_st == other.DataCad_st;
+            => other != null && Num_st == other.Num_st && Codigo_st == other.Codigo_st && Descricao_st == other.Descricao_st && Tipo_st == other.Tipo_st && Atinat_st == other.Atinat_st && UsrCad_st == other.UsrCad_st && DataCad_st == other.DataCad_st;
 
         /// <summary>
         /// XOR of the field hashes; a null Codigo_st, Descricao_st or UsrCad_st hashes as 0. Because
