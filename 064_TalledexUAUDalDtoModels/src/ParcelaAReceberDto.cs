@@ -76,8 +76,16 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Equality is a comparison of hashes only, so any field left out of GetHashCode cannot
-            // make two instalments differ.
+            // Instances of this type are compared field by field; other implementations are
+            // compared through their hash values.
+            if (other is ParcelaAReceberDto o)
+            {
+                return Empresa == o.Empresa && Obra == o.Obra && Venda == o.Venda && Mapa == o.Mapa
+                    && Juros == o.Juros && Correcao == o.Correcao
+                    && ValorPresenteParcela == o.ValorPresenteParcela && ValorCorrigido == o.ValorCorrigido
+                    && ReferenciaExterna == o.ReferenciaExterna && Parcela == o.Parcela
+                    && TipoParcela == o.TipoParcela && IdUnicoParcelaCerc == o.IdUnicoParcelaCerc;
+            }
             return GetHashCode() == other.GetHashCode();
         }
 

@@ -65,13 +65,35 @@ namespace Talledex.UAU.Dal.Dto.Models
         public override bool Equals(object obj) => Equals(obj as IUnidadeDto);
 
         /// <summary>
-        /// Two units are equal when their combined hashes match, so hash collisions count as
-        /// equality.
+        /// Two units are equal when every field matches; other implementations are compared
+        /// through their hash values.
         /// </summary>
         public bool Equals(IUnidadeDto other)
         {
             if (other == null) return false;
-            return this.GetHashCode() == other.GetHashCode();
+            var o = other as UnidadeDto;
+            if (o == null) return this.GetHashCode() == other.GetHashCode();
+            return ReferenciaExternaProjeto == o.ReferenciaExternaProjeto
+                && IdentificadorQuadraTorre == o.IdentificadorQuadraTorre
+                && IdentificadorUnidade == o.IdentificadorUnidade
+                && TipoImovel == o.TipoImovel
+                && TipoOperacao == o.TipoOperacao
+                && FracaoIdealTipo == o.FracaoIdealTipo
+                && FracaoIdeal == o.FracaoIdeal
+                && MetragemTotal == o.MetragemTotal
+                && MetragemUtil == o.MetragemUtil
+                && Pavimento == o.Pavimento
+                && QuantidadeGaragensPrivativas == o.QuantidadeGaragensPrivativas
+                && PrecoM2 == o.PrecoM2
+                && DataTabela == o.DataTabela
+                && IdentificacaoOnus == o.IdentificacaoOnus
+                && StatusUnidade == o.StatusUnidade
+                && ClassificacaoDirecionamentoUnidade == o.ClassificacaoDirecionamentoUnidade
+                && IdSpe == o.IdSpe
+                && IdUnidade == o.IdUnidade
+                && IdEmpresa == o.IdEmpresa
+                && IdProduto == o.IdProduto
+                && QuantidadeDormitorios == o.QuantidadeDormitorios;
         }
 
         /// <summary>
