@@ -417,16 +417,16 @@ namespace Talledex.UAU.RegistroRecebiveis
                         dadosContratosVendasUAU, ContratoVendaTransmitidas);
                 }
 
-                if (ContratoVendaAtualizar.Count > 0)
+                // Changed contracts are sent in one batch per map, each validated with its own
+                // map number.
+                foreach (int numMapa in listaNumMapaConfigEmpreendimento.Distinct().ToList())
                 {
                     var dto = new Modelos.DtoCerc.EnvioEmpreendimentoCompletoDto();
 
-                    dto.ContratoVendaDto = ContratoVendaAtualizar;
+                    dto.ContratoVendaDto = ContratoVendaAtualizar.Where((c, i) => listaNumMapaConfigEmpreendimento[i] == numMapa).ToList();
 
-                    // All changed contracts are sent in one batch, using the first collected map
-                    // number for user validation.
                     var retornoVendas = AtualizarContratoVendaCerc(dto, ContextoSeguranca.UsuarioUAU,
-                                                                        listaNumMapaConfigEmpreendimento[0], TipoRegistroRecebiveis.Atualizacao);
+                                                                        numMapa, TipoRegistroRecebiveis.Atualizacao);
 
                     if (retornoVendas.Status == Helpers.Execucao.StatusReturn.BadRequest && sucesso)
                     {

@@ -409,16 +409,19 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                 if (quadraTorreEnvio.Count > 0)
                 {
-                    EnvioEmpreendimentoCompletoDto envioEmpreendimentoCompletoAtualizaQuadraTorre = new EnvioEmpreendimentoCompletoDto();
-                    envioEmpreendimentoCompletoAtualizaQuadraTorre.QuadraTorreDto = quadraTorreEnvio;
-                    // All changed blocks and towers from every development go out in one request,
-                    // and only the first development's map id is passed along with it.
-                    var resultadoQuadraTorreAtualizado = AtualizarQuadrasTorresCerc(envioEmpreendimentoCompletoAtualizaQuadraTorre, ContextoSeguranca.UsuarioUAU, idsMapa[0]);
+                    // Changed blocks and towers go out in one request per development, each with
+                    // the map id of the development they belong to.
+                    foreach (int idMapa in idsMapa.Distinct().ToList())
+                    {
+                        EnvioEmpreendimentoCompletoDto envioEmpreendimentoCompletoAtualizaQuadraTorre = new EnvioEmpreendimentoCompletoDto();
+                        envioEmpreendimentoCompletoAtualizaQuadraTorre.QuadraTorreDto = quadraTorreEnvio.Where((q, i) => idsMapa[i] == idMapa).ToList();
+                        var resultadoQuadraTorreAtualizado = AtualizarQuadrasTorresCerc(envioEmpreendimentoCompletoAtualizaQuadraTorre, ContextoSeguranca.UsuarioUAU, idMapa);
 
-                    if (resultadoQuadraTorreAtualizado.Status == StatusReturn.Error && resultadoGeral == true)
-                        resultadoGeral = false;
+                        if (resultadoQuadraTorreAtualizado.Status == StatusReturn.Error && resultadoGeral == true)
+                            resultadoGeral = false;
 
-                    mensagensServico += resultadoQuadraTorreAtualizado.GetMessages("\n");
+                        mensagensServico += resultadoQuadraTorreAtualizado.GetMessages("\n");
+                    }
                 }
                 else
                 {
@@ -556,16 +559,19 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                 if (unidadeEnvio.Count > 0)
                 {
-                    EnvioEmpreendimentoCompletoDto envioEmpreendimentoCompletoAtualizaUnidades = new EnvioEmpreendimentoCompletoDto();
-                    envioEmpreendimentoCompletoAtualizaUnidades.UnidadeDto = unidadeEnvio;
-                    // As with blocks, one request carries every changed unit, paired with the
-                    // first map id only.
-                    var resultadoUnidadeAtualizado = AtualizarUnidadesCerc(envioEmpreendimentoCompletoAtualizaUnidades, ContextoSeguranca.UsuarioUAU, idsMapa[0]);
+                    // As with blocks, changed units go out in one request per development, each
+                    // with its own map id.
+                    foreach (int idMapa in idsMapa.Distinct().ToList())
+                    {
+                        EnvioEmpreendimentoCompletoDto envioEmpreendimentoCompletoAtualizaUnidades = new EnvioEmpreendimentoCompletoDto();
+                        envioEmpreendimentoCompletoAtualizaUnidades.UnidadeDto = unidadeEnvio.Where((u, i) => idsMapa[i] == idMapa).ToList();
+                        var resultadoUnidadeAtualizado = AtualizarUnidadesCerc(envioEmpreendimentoCompletoAtualizaUnidades, ContextoSeguranca.UsuarioUAU, idMapa);
 
-                    if (resultadoUnidadeAtualizado.Status == StatusReturn.Error && resultadoGeral == true)
-                        resultadoGeral = false;
+                        if (resultadoUnidadeAtualizado.Status == StatusReturn.Error && resultadoGeral == true)
+                            resultadoGeral = false;
 
-                    mensagensServico += resultadoUnidadeAtualizado.GetMessages("\n");
+                        mensagensServico += resultadoUnidadeAtualizado.GetMessages("\n");
+                    }
                 }
                 else
                 {
