@@ -467,9 +467,9 @@ namespace Talledex.UAU.RegistroRecebiveis
                 vendaHist: 0,
                 tipoRegistro: TipoRegistroRecebiveis.Inativacao);
 
-                // Only a NotFound status marks the run as failed. Other statuses count as
+                // A failed contract send (Falha) marks the run as failed. Other statuses count as
                 // completed.
-                if (retornoTransmitirContrato.Status == StatusReturn.NotFound && concluidoSemErros)
+                if (retornoTransmitirContrato.Status == StatusReturn.Falha && concluidoSemErros)
                 {
                     concluidoSemErros = false;
                 }

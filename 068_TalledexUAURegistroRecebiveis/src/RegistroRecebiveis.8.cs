@@ -193,7 +193,7 @@ namespace Talledex.UAU.RegistroRecebiveis
 
         /// <summary>
         /// Sends each new sale in a fixed order: unit, contract, buyer, buyer-contract link. Each
-        /// step runs only if the previous one did not return Error, so a later record is never sent
+        /// step runs only if the previous one did not fail (BadRequest/Falha), so a later record is never sent
         /// without its predecessor. Returns the flag as text plus the accumulated messages.
         /// </summary>
         public List<string> TransmitirNovasVendas()
@@ -251,7 +251,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     // buyer and link below are sent as Criacao.
                     var retornoTransmitirUnidade = TransmitirUnidadeCerc(envioEmpreendimento, numMapa, UAUInfra.ContextoSeguranca.UsuarioUAU, true, TipoRegistroRecebiveis.Atualizacao);
 
-                    if (retornoTransmitirUnidade.Status == StatusReturn.Error)
+                    if (retornoTransmitirUnidade.Status == StatusReturn.BadRequest)
                     {
                         transmitEmpreendimento = false;
                         // Messages from both success and error paths are appended, each prefixed
@@ -266,7 +266,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                         // transmission.
                         var retornoTransmitirContrato = TransmitirContratoCerc(envioEmpreendimento, numMapa, UAUInfra.ContextoSeguranca.UsuarioUAU, empresa, domicilioBancario.IdPadraoCobranca, 0, TipoRegistroRecebiveis.Criacao);
 
-                        if (retornoTransmitirContrato.Status == StatusReturn.Error)
+                        if (retornoTransmitirContrato.Status == StatusReturn.Falha)
                         {
                             transmitEmpreendimento = false;
                             messagesError = messagesError + "Empreendimento: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaProjeto + "\nContrato: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaContrato + "\n" + retornoTransmitirContrato.GetMessages("\n");
@@ -276,7 +276,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             messagesError = messagesError + "Empreendimento: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaProjeto + "\nContrato: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaContrato + "\n" + retornoTransmitirContrato.GetMessages("\n");
                             var retornoTransmitirMutuario = TransmitirMutuarioCerc(envioEmpreendimento, numMapa, UAUInfra.ContextoSeguranca.UsuarioUAU, TipoRegistroRecebiveis.Criacao);
 
-                            if (retornoTransmitirMutuario.Status == StatusReturn.Error)
+                            if (retornoTransmitirMutuario.Status == StatusReturn.Falha)
                             {
                                 transmitEmpreendimento = false;
                                 messagesError = messagesError + "Empreendimento: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaProjeto + "\nContrato: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaContrato + "\n" + retornoTransmitirMutuario.GetMessages("\n");
@@ -286,7 +286,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 messagesError = messagesError + "Empreendimento: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaProjeto + "\nContrato: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaContrato + "\n" + retornoTransmitirMutuario.GetMessages("\n");
                                 var retornoTransmitirVinculoMutuario = TransmitirMutuarioVinculoCerc(envioEmpreendimento, numMapa, UAUInfra.ContextoSeguranca.UsuarioUAU, TipoRegistroRecebiveis.Criacao);
 
-                                if (retornoTransmitirVinculoMutuario.Status == StatusReturn.Error)
+                                if (retornoTransmitirVinculoMutuario.Status == StatusReturn.Falha)
                                 {
                                     transmitEmpreendimento = false;
                                     messagesError = messagesError + "Empreendimento: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaProjeto + "\nContrato: " + envioEmpreendimento.ContratoVendaDto[0].referenciaExternaContrato + "\n" + retornoTransmitirVinculoMutuario.GetMessages("\n");
