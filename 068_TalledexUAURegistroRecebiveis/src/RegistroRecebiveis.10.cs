@@ -230,8 +230,8 @@ namespace Talledex.UAU.RegistroRecebiveis
                     // exactly one.
                     var codigo = respostaCERC.response[0].retorno.codigoHttp;
                     IdentificadorRegistroRecebiveis identificador = IdentificadorRegistroRecebiveis.Nenhum;
-                    // Both 200 and 201 count as success. Any other code apart from 400 leaves the
-                    // result in its default state, with no log written.
+                    // Both 200 and 201 count as success. Any other code is logged and reported as
+                    // a failure.
                     if (codigo == 201 || codigo == 200)
                     {
                         // se gerou com sucesso grava id no empreendimento transmitido
@@ -245,7 +245,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                         resultadoRetorno.AppendLine("Transmissão do domicílio bancário realizada com sucesso.").AppendLine();
                         retorno.Status = StatusReturn.OK;
                     }
-                    else if (codigo == 400)
+                    else
                     {
                         resultadoRetorno.AppendLine("Falha na transmissão do domicílio bancário.").AppendLine();
                         // Only the errors from the first message are collected and logged.
@@ -351,7 +351,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             // status stays at its default.
                             retorno.Status = StatusReturn.OK;
                         }
-                        else if (codigo == 400)
+                        else
                         {
                             resultadoRetorno.AppendLine("Falha na transmissão da unidade.").AppendLine();
                             foreach (ErrosRetorno erro in respostaCERC.response[0].retorno.mensagens[0].erros)

@@ -234,7 +234,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                     #endregion
 
                                     #region 400 Bad Request
-                                    else if (httpCode == 400)
+                                    else
                                     {
                                         mensagens.AppendLine("Falha na transmissão das parcelas do contrato.").AppendLine();
                                         foreach (var erro in enviarParcelas.response[0].retorno.mensagens[0].erros)
@@ -337,7 +337,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             #endregion
 
                             #region 400 Bad Request
-                            else if (httpCode == 400)
+                            else
                             {
                                 mensagens.AppendLine("Falha na transmissão do mutuário.").AppendLine();
                                 foreach (var erro in enviarMutuario.response[0].retorno.mensagens[0].erros)
@@ -412,7 +412,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                     #endregion
 
                                     #region 400 Bad Request
-                                    else if (httpCode == 400)
+                                    else
                                     {
                                         mensagens.AppendLine("Falha na transmissão do e-mail do mutuário.").AppendLine();
                                         foreach (var erro in enviarContato.response[0].retorno.mensagens[0].erros)
@@ -474,7 +474,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                                 #endregion
 
                                 #region 400 Bad Request
-                                else if (httpCode == 400)
+                                else
                                 {
                                     mensagens.AppendLine("Falha na transmissão do telefone do mutuário.").AppendLine();
                                     foreach (var erro in enviarContato.response[0].retorno.mensagens[0].erros)
@@ -604,7 +604,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             #endregion
 
                             #region 400 Bad Request
-                            else if (httpCode == 400)
+                            else
                             {
                                 mensagens.AppendLine("Falha na transmissão do vínculo do mutuário com o contrato.").AppendLine();
                                 foreach (var erro in enviarVinculoMutuario.response[0].retorno.mensagens[0].erros)
