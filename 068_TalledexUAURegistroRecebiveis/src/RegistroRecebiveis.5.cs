@@ -411,7 +411,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                             // A contact may hold several e-mails separated by ';'. Each part is
                             // sent on its own, reusing the same DTO object. After the loop,
                             // contato keeps only the last part.
-                            var email = contatoEmail.contato.Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries);
+                            var email = contatoEmail.contato.Split(';').Select(x => x.Trim()).Where(x => x.Length > 0).ToArray();
                             foreach (var emailIndividual in email)
                             {
                                 contatoEmail.contato = emailIndividual;
@@ -670,7 +670,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                         GravarEmpreendimentoTransmitido(responseCercEmpreendimento.response[0].conteudo, responseCercEmpreendimento.JsonRequisicao, usuarioLogado);
                         jsonRetornoCerc.AppendLine("Finalização do empreendimento realizada com sucesso.").AppendLine();
                     }
-                    else if (httpStatusEmpreendimento == 400)
+                    else
                     {
                         jsonRetornoCerc.AppendLine("Falha na finalização do empreendimento.").AppendLine();
                         foreach (var retorno in responseCercEmpreendimento.response[0].retorno.mensagens[0].erros)
@@ -778,15 +778,15 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                 // As in the finalize flow, the reply is recorded only for a development already
                 // stored with a matching registration number. In any other case the request still
-                // goes out and the result is ignored.
-                if (empreendimentoTransmitido)
+                // goes out; a 400 reply is reported, any other result is ignored.
+                if (empreendimentoTransmitido || httpStatusEmpreendimento == 400)
                 {
                     if (httpStatusEmpreendimento == 201 || httpStatusEmpreendimento == 200)
                     {
                         GravarEmpreendimentoTransmitido(responseCercEmpreendimento.response[0].conteudo, responseCercEmpreendimento.JsonRequisicao, usuarioLogado);
                         jsonRetornoCerc.AppendLine("Inativação do empreendimento realizada com sucesso.").AppendLine();
                     }
-                    else if (httpStatusEmpreendimento == 400)
+                    else
                     {
                         jsonRetornoCerc.AppendLine("Falha na inativação do empreendimento.").AppendLine();
                         foreach (var retorno in responseCercEmpreendimento.response[0].retorno.mensagens[0].erros)
