@@ -263,6 +263,8 @@ namespace Talledex.UAU.RegistroRecebiveis
         private ApiMethodRoute MontarRequisicaoCercLista<T>(IEnumerable<IRequisicaoCerc> dto)
         {
             var _tokenAcesso = ObterTokenAcesso();
+            if (!_tokenAcesso)
+                throw new InvalidOperationException("Não foi possível obter o token de acesso.");
 
             // The route name is taken from the first item, so every item in the batch is expected
             // to share the same route.
