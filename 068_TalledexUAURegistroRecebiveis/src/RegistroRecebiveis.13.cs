@@ -328,14 +328,16 @@ namespace Talledex.UAU.RegistroRecebiveis
                     else
                     {
                         dadosTransmitidos.AppendLine("Falha na transmissão do contrato.").AppendLine();
+                        var errosContrato = new List<Modelos.ErrosRetorno>();
                         foreach (var erro in responseContrato.response[0].retorno.mensagens[0].erros)
                         {
                             errosRetorno.Add(erro);
+                            errosContrato.Add(erro);
                         }
 
-                        // The error text is rebuilt from all errors collected so far, so later
-                        // failures also carry the earlier ones.
-                        dadosErro = ObterErroCerc(errosRetorno);
+                        // The log of this contract gets only its own errors; the final message
+                        // below lists the errors of every contract.
+                        dadosErro = ObterErroCerc(errosContrato);
 
                         if (tipoRegistro == TipoRegistroRecebiveis.Atualizacao)
                         {
@@ -359,7 +361,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                 if (errosRetorno.Any())
                 {
                     result.Status = StatusReturn.BadRequest;
-                    result.AddMessage($"Houve erros no processamento: {dadosErro}");
+                    result.AddMessage($"Houve erros no processamento: {ObterErroCerc(errosRetorno)}");
                 }
                 else
                 {
