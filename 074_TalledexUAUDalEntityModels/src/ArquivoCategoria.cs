@@ -69,8 +69,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 			StringBuilder pStr = new StringBuilder();
 			pStr.Append ("{")
 				.AppendFormat("\"Num_int\":{0}", Num_arc)
-				.AppendFormat("\"Nome_int\":\"{0}\"", Nome_arc)
-				.AppendFormat("\"Ativo_int\":{0}", NumGru_arc)
+				.AppendFormat(",\"Nome_int\":\"{0}\"", Nome_arc)
+				.AppendFormat(",\"Ativo_int\":{0}", NumGru_arc)
 				.Append ("}");
 			return pStr.ToString ();
 		}

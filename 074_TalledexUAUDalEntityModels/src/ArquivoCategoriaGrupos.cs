@@ -37,7 +37,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 		/// <summary>
-		/// Equality is decided only by comparing hash codes, and null is never equal.
+		/// Equality compares the key and the name, and null is never equal.
 		/// </summary>
 		public bool Equals(IArquivoCategoriaGrupos other)
 		{
@@ -46,7 +46,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 				return false;
 			}
 				
-			return this.GetHashCode() == other.GetHashCode();
+			return Num_acg == other.Num_acg && Nome_acg == other.Nome_acg;
 		}
 	
 		/// <summary>

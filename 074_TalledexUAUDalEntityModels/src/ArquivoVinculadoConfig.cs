@@ -49,7 +49,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 		/// <summary>
-		/// Equal only when hashes match, and null is never equal.
+		/// Equal only when all seven fields match, and null is never equal.
 		/// </summary>
 		public bool Equals(IArquivoVinculadoConfig other)
 		{
@@ -58,7 +58,9 @@ namespace Talledex.UAU.Dal.Entity.Models
 				return false;
 			}
 				
-			return this.GetHashCode() == other.GetHashCode();
+			return Num_avc == other.Num_avc && ChavePasta_avc == other.ChavePasta_avc && ChaveArquivo_avc == other.ChaveArquivo_avc
+				&& NumAcg_avc == other.NumAcg_avc && Identificador_avc == other.Identificador_avc
+				&& OpcaoPasta_avc == other.OpcaoPasta_avc && OpcaoArquivo_avc == other.OpcaoArquivo_avc;
 		}
 	
 		/// <summary>

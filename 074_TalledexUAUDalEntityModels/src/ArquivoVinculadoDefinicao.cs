@@ -70,8 +70,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 		}
 	
 		/// <summary>
-		/// Each entry after the first starts its key with a quote, a comma and a space. The printed
-		/// keys therefore carry a leading ", " inside the quotes, and the booleans and char are
+		/// Each entry after the first is preceded by a comma, and the booleans and char are
 		/// quoted.
 		/// </summary>
 		public override string ToString ()
@@ -79,12 +78,12 @@ namespace Talledex.UAU.Dal.Entity.Models
 			StringBuilder pStr = new StringBuilder();
 			pStr.Append ("{")
 				.AppendFormat("\"Num_avd\":{0}", Num_avd)
-				.AppendFormat("\", ConstGeral_avd\":\"{0}\"", ConstGeral_avd)
-				.AppendFormat("\", Consulta_avd\":\"{0}\"", Consulta_avd)
-				.AppendFormat("\", RemoverEspacoPasta_avd\":\"{0}\"", RemoverEspacoPasta_avd)
-				.AppendFormat("\", RemoverEspacoArquivo_avd\":\"{0}\"", RemoverEspacoArquivo_avd)
-				.AppendFormat("\", SeparadorArquivo_adv\":\"{0}\"", SeparadorArquivo_adv)
-				.AppendFormat("\", ColunasBd_avd\":\"{0}\"", ColunasBd_avd)
+				.AppendFormat(",\"ConstGeral_avd\":\"{0}\"", ConstGeral_avd)
+				.AppendFormat(",\"Consulta_avd\":\"{0}\"", Consulta_avd)
+				.AppendFormat(",\"RemoverEspacoPasta_avd\":\"{0}\"", RemoverEspacoPasta_avd)
+				.AppendFormat(",\"RemoverEspacoArquivo_avd\":\"{0}\"", RemoverEspacoArquivo_avd)
+				.AppendFormat(",\"SeparadorArquivo_adv\":\"{0}\"", SeparadorArquivo_adv)
+				.AppendFormat(",\"ColunasBd_avd\":\"{0}\"", ColunasBd_avd)
 				.Append ("}");
 			return pStr.ToString ();
 		}

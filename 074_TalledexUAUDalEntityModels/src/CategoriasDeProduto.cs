@@ -31,7 +31,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Codigo_cger == other.Codigo_cger && this.Desc_cger == other.Desc_cger;
         }
         /// <summary>
         /// Both the code and the description feed the hash, so changing the description changes the

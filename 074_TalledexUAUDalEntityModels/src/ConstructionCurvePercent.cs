@@ -64,7 +64,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override Boolean Equals(Object obj) => Equals(obj as IConstructionCurvePercent);
 
         /// <inheritdoc/>
-        public Boolean Equals(IConstructionCurvePercent other) => !(other is null) && GetHashCode() == ((IDataBase)other).GetHashCode();
+        public Boolean Equals(IConstructionCurvePercent other) => !(other is null)
+            && Id_cop == other.Id_cop && Empresa_cop == other.Empresa_cop && Obra_cop == other.Obra_cop
+            && Mes_cop == other.Mes_cop && Percent_cop == other.Percent_cop && DataCad_cop == other.DataCad_cop
+            && UsrCad_cop == other.UsrCad_cop;
 
         /// <inheritdoc/>
         public override Int32 GetHashCode()
@@ -78,8 +81,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             .Hash(UsrCad_cop);
 
         /// <summary>
-        /// Builds a JSON-like text for display and logging. Obra_cop, Mes_cop, Percent_cop and
-        /// DataCad_cop are quoted; Id_cop, Empresa_cop and UsrCad_cop are not.
+        /// Builds a JSON-like text for display and logging. Obra_cop, Mes_cop, Percent_cop,
+        /// DataCad_cop and UsrCad_cop are quoted; Id_cop and Empresa_cop are not.
         /// </summary>
         public override String ToString()
         {
@@ -95,7 +98,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                 .AppendFormat(",\"Mes_cop\":\"{0}\"", Mes_cop.ToString("MM/yyyy"))
                 .AppendFormat(",\"Percent_cop\":\"{0}\"", Percent_cop.ToString("F6"))
                 .AppendFormat(",\"DataCad_cop\":\"{0}\"", DataCad_cop.ToString("dd/MM/yyyy"))
-                .AppendFormat(",\"UsrCad_cop\":{0}", UsrCad_cop)
+                .AppendFormat(",\"UsrCad_cop\":\"{0}\"", UsrCad_cop)
                 .Append("}");
             // A null Obra_cop or UsrCad_cop is written as empty text, not as null.
             return rep.ToString();

@@ -69,7 +69,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override Boolean Equals(Object obj) => Equals(obj as IConstructionCurvePercentHistory);
 
         /// <inheritdoc/>
-        public Boolean Equals(IConstructionCurvePercentHistory other) => !(other is null) && GetHashCode() == ((IDataBase)other).GetHashCode();
+        public Boolean Equals(IConstructionCurvePercentHistory other) => !(other is null)
+            && Id_coph == other.Id_coph && IdCop_coph == other.IdCop_coph && Empresa_coph == other.Empresa_coph
+            && Obra_coph == other.Obra_coph && Mes_coph == other.Mes_coph && Percent_coph == other.Percent_coph
+            && DataCad_coph == other.DataCad_coph && UsrCad_coph == other.UsrCad_coph;
 
         /// <inheritdoc/>
         public override Int32 GetHashCode()
@@ -96,13 +99,13 @@ namespace Talledex.UAU.Dal.Entity.Models
             // the current culture.
             rep.Append("{")
                 .AppendFormat("\"Id_coph\":{0}", Id_coph)
-                .AppendFormat("\"IdCop_coph\":{0}", IdCop_coph)
-                .AppendFormat("\"Empresa_coph\":{0}", Empresa_coph)
-                .AppendFormat("\"Obra_coph\":\"{0}\"", Obra_coph)
-                .AppendFormat("\"Mes_coph\":\"{0}\"", Mes_coph.ToString("MM/yyyy"))
-                .AppendFormat("\"Percent_coph\":\"{0}\"", Percent_coph.ToString("F6"))
-                .AppendFormat("\"DataCad_coph\":\"{0}\"", DataCad_coph.ToString("dd/MM/yyyy"))
-                .AppendFormat("\"UsrCad_coph\":\"{0}\"", UsrCad_coph)
+                .AppendFormat(",\"IdCop_coph\":{0}", IdCop_coph)
+                .AppendFormat(",\"Empresa_coph\":{0}", Empresa_coph)
+                .AppendFormat(",\"Obra_coph\":\"{0}\"", Obra_coph)
+                .AppendFormat(",\"Mes_coph\":\"{0}\"", Mes_coph.ToString("MM/yyyy"))
+                .AppendFormat(",\"Percent_coph\":\"{0}\"", Percent_coph.ToString("F6"))
+                .AppendFormat(",\"DataCad_coph\":\"{0}\"", DataCad_coph.ToString("dd/MM/yyyy"))
+                .AppendFormat(",\"UsrCad_coph\":\"{0}\"", UsrCad_coph)
                 .Append("}");
             // Null text fields come out empty, so a missing UsrCad_coph cannot be told apart from
             // an empty one.

@@ -36,8 +36,7 @@ namespace Talledex.UAU.Dal.Entity.Models {
         [DataMember] public String UsrCad_cspc { get; set; }
         [DataMember] public DateTime DataCad_cspc { get; set; }
         /// <summary>
-        /// Null is never equal. Otherwise equality is a match of whole-record hashes, and the
-        /// argument must implement IDataBase for the cast.
+        /// Null is never equal. Otherwise all thirteen properties must match.
         /// </summary>
         public Boolean Equals(IControleSPCSerasa other)
         {
@@ -46,13 +45,16 @@ namespace Talledex.UAU.Dal.Entity.Models {
                 return false;
             }
 
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Id_cspc == other.Id_cspc && Empresa_cspc == other.Empresa_cspc && Obra_cspc == other.Obra_cspc
+                && NumVen_cspc == other.NumVen_cspc && TipoPar_cspc == other.TipoPar_cspc && NumParc_cspc == other.NumParc_cspc
+                && NumParcGer_cspc == other.NumParcGer_cspc && ValParc_cspc == other.ValParc_cspc && NumInt_cspc == other.NumInt_cspc
+                && Status_cspc == other.Status_cspc && IdRegra_cspc == other.IdRegra_cspc && UsrCad_cspc == other.UsrCad_cspc
+                && DataCad_cspc == other.DataCad_cspc;
         }
         public override Boolean Equals(Object obj)
             => Equals(obj as IControleSPCSerasa);
         /// <summary>
-        /// Lists all thirteen properties. A new column must be added here as well, or it will not
-        /// affect equality.
+        /// Lists all thirteen properties. A new column must be added here and to Equals as well.
         /// </summary>
         public override Int32 GetHashCode()
             => HashCode.Start

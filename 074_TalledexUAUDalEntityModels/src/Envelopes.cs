@@ -74,8 +74,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IEnvelopes other) => other is null ? false : other.GetHashCode() == this.GetHashCode();
 
         /// <summary>
-        /// JSON-like text only: no commas between pairs and no escaping of quotes in strings, so
-        /// the output is not parseable JSON.
+        /// JSON-like text only: no escaping of quotes in strings, so a value holding a quote makes
+        /// the output unparseable JSON.
         /// </summary>
         public override string ToString()
         {
@@ -84,16 +84,16 @@ namespace Talledex.UAU.Dal.Entity.Models
             // after its colon.
             sb.Append("{")
                 .AppendFormat("\"Num_env\":{0}", Num_env)
-                .AppendFormat("\"NumInt_env\":{0}", NumInt_env)
-                .AppendFormat("\"NumExterno_env\":\"{0}\"", NumExterno_env)
-                .AppendFormat("\"ParametrosExterno_env\":\"{0}\"", ParametrosExterno_env)
-                .AppendFormat("\"Descricao_env\":\"{0}\"", Descricao_env)
-                .AppendFormat("\"UsrCad_env\":\"{0}\"", UsrCad_env)
-                .AppendFormat("\"DataCad_env\":\"{0}\"", DataCad_env)
-                .AppendFormat("\"UsrAlt_env\":\"{0}\"", UsrAlt_env)
-                .AppendFormat("\"DataAlt_env\":\"{0}\"", DataAlt_env)
-                .AppendFormat("\"Status_env\":{0}", Status_env)
-                .AppendFormat("\"TipoProcessoVinc_env\":{0}", TipoProcessoVinc_env)
+                .AppendFormat(",\"NumInt_env\":{0}", NumInt_env)
+                .AppendFormat(",\"NumExterno_env\":\"{0}\"", NumExterno_env)
+                .AppendFormat(",\"ParametrosExterno_env\":\"{0}\"", ParametrosExterno_env)
+                .AppendFormat(",\"Descricao_env\":\"{0}\"", Descricao_env)
+                .AppendFormat(",\"UsrCad_env\":\"{0}\"", UsrCad_env)
+                .AppendFormat(",\"DataCad_env\":\"{0}\"", DataCad_env)
+                .AppendFormat(",\"UsrAlt_env\":\"{0}\"", UsrAlt_env)
+                .AppendFormat(",\"DataAlt_env\":\"{0}\"", DataAlt_env)
+                .AppendFormat(",\"Status_env\":{0}", Status_env)
+                .AppendFormat(",\"TipoProcessoVinc_env\":{0}", TipoProcessoVinc_env)
             .Append("}");
 
             return sb.ToString();

@@ -59,19 +59,19 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IEnvelopesAssinaturas other) => other is null ? false : other.GetHashCode() == this.GetHashCode();
 
         /// <summary>
-        /// Pairs print without commas and strings are not escaped, so a name or email holding a
-        /// quote alters the text's structure.
+        /// Strings are not escaped, so a name or email holding a quote alters the text's
+        /// structure.
         /// </summary>
         public override string ToString()
         {
             var sb = new StringBuilder();
             sb.Append("{")
                 .AppendFormat("\"Num_enva\":{0}", Num_enva)
-                .AppendFormat("\"NumEnvd_enva\":{0}", NumEnvd_enva)
-                .AppendFormat("\"Email_enva\":\"{0}\"", Email_enva)
-                .AppendFormat("\"Nome_enva\":\"{0}\"", Nome_enva)
-                .AppendFormat("\"Status_enva\":{0}", Status_enva)
-                .AppendFormat("\"Ordem_enva\":{0}", Ordem_enva)
+                .AppendFormat(",\"NumEnvd_enva\":{0}", NumEnvd_enva)
+                .AppendFormat(",\"Email_enva\":\"{0}\"", Email_enva)
+                .AppendFormat(",\"Nome_enva\":\"{0}\"", Nome_enva)
+                .AppendFormat(",\"Status_enva\":{0}", Status_enva)
+                .AppendFormat(",\"Ordem_enva\":{0}", Ordem_enva)
             .Append("}");
 
             return sb.ToString();

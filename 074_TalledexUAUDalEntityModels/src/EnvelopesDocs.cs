@@ -48,10 +48,11 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public override bool Equals(object obj) => this.Equals(obj as IEnvelopesDocs);
         /// <summary>
-        /// Equality compares hash codes only, so a hash collision makes two different documents
-        /// compare equal.
+        /// Equality compares the six mapped fields.
         /// </summary>
-        public bool Equals(IEnvelopesDocs other) => other is null ? false : other.GetHashCode() == this.GetHashCode();
+        public bool Equals(IEnvelopesDocs other) => other is null ? false :
+            Num_envd == other.Num_envd && NumEnv_envd == other.NumEnv_envd && Nome_envd == other.Nome_envd
+            && Extensao_envd == other.Extensao_envd && Ordem_envd == other.Ordem_envd && ParametroExterno_envd == other.ParametroExterno_envd;
 
         /// <summary>
         /// Strings are not escaped, so the text cannot always be read back

@@ -40,8 +40,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // The cast throws if the other instance does not implement IDataBase.
-      return GetHashCode() == ((IDataBase)other).GetHashCode();
+      return Num_ei == other.Num_ei && UsuarioAcao_ei == other.UsuarioAcao_ei && DataAcao_ei == other.DataAcao_ei
+        && DadosEnvio_ei == other.DadosEnvio_ei && OrigemEnvio_ei == other.OrigemEnvio_ei && DestinoEnvio_ei == other.DestinoEnvio_ei;
     }
 
     public override int GetHashCode()

@@ -79,7 +79,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
         
         /// <summary>
-        /// Produces a display string shaped like JSON but without commas or escaping. The null
+        /// Produces a display string shaped like JSON but without escaping. The null
         /// DataAlt_int appears as an empty quoted value.
         /// </summary>
         public override string ToString()
@@ -89,13 +89,13 @@ namespace Talledex.UAU.Dal.Entity.Models
             sbResult
                 .Append("{")
                 .AppendFormat("\"Num_int\":{0}", this.Num_int)
-                .AppendFormat("\"Nome_int\":\"{0}\"", this.Nome_int)
-                .AppendFormat("\"Descr_int\":\"{0}\"", this.Descr_int)
-                .AppendFormat("\"UsrCad_int\":\"{0}\"", this.UsrCad_int)
-                .AppendFormat("\"DataCad_int\":\"{0}\"", this.DataCad_int)
-                .AppendFormat("\"UsrAlt_int\":\"{0}\"", this.UsrAlt_int)
-                .AppendFormat("\"DataAlt_int\":\"{0}\"", this.DataAlt_int)
-                .AppendFormat("\"Ativo_int\":{0}", this.Ativo_int.ToString())
+                .AppendFormat(",\"Nome_int\":\"{0}\"", this.Nome_int)
+                .AppendFormat(",\"Descr_int\":\"{0}\"", this.Descr_int)
+                .AppendFormat(",\"UsrCad_int\":\"{0}\"", this.UsrCad_int)
+                .AppendFormat(",\"DataCad_int\":\"{0}\"", this.DataCad_int)
+                .AppendFormat(",\"UsrAlt_int\":\"{0}\"", this.UsrAlt_int)
+                .AppendFormat(",\"DataAlt_int\":\"{0}\"", this.DataAlt_int)
+                .AppendFormat(",\"Ativo_int\":{0}", this.Ativo_int.ToString())
                 .Append("}");
 
             return sbResult.ToString();

@@ -87,11 +87,11 @@ namespace Talledex.UAU.Dal.Entity.Models
             var sb = new System.Text.StringBuilder();
             sb.Append("{")
                 .AppendFormat("\"Identificador_nfe\":{0}",this.Identificador_nfe)
-                .AppendFormat("\"TipoArquivo_nfe\":{0}",this.TipoArquivo_nfe)
-                .AppendFormat("\"Chave_nfe\":\"{0}\"",this.Chave_nfe)
-                .AppendFormat("\"DataCad_nfe\":\"{0}\"",this.DataCad_nfe)
-                .AppendFormat("\"Status_nfe\":{0}",this.Status_nfe)
-                .AppendFormat("\"CNPJDestinatario_nfe\":{0}",this.CNPJDestinatario_nfe)
+                .AppendFormat(",\"TipoArquivo_nfe\":{0}",this.TipoArquivo_nfe)
+                .AppendFormat(",\"Chave_nfe\":\"{0}\"",this.Chave_nfe)
+                .AppendFormat(",\"DataCad_nfe\":\"{0}\"",this.DataCad_nfe)
+                .AppendFormat(",\"Status_nfe\":{0}",this.Status_nfe)
+                .AppendFormat(",\"CNPJDestinatario_nfe\":{0}",this.CNPJDestinatario_nfe)
                 .Append("}");
             
             return sb.ToString();

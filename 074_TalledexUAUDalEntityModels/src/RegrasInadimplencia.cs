@@ -83,8 +83,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Builds a JSON-like string for display. There are no commas between pairs and values are
-        /// not escaped, so the output is not meant to be parsed.
+        /// Builds a JSON-like string for display. Values are not escaped, so the output is not
+        /// meant to be parsed.
         /// </summary>
         public override string ToString()
         {
@@ -93,14 +93,14 @@ namespace Talledex.UAU.Dal.Entity.Models
             sbResult
                 .Append("{")
                 .AppendFormat("\"Id_rin\":{0}", this.Id_rin)
-                .AppendFormat("\"DescRegraInad_rin\":\"{0}\"", this.DescRegraInad_rin)
-                .AppendFormat("\"NumInt_rin\":\"{0}\"", this.NumInt_rin)
-                .AppendFormat("\"UsrCad_rin\":\"{0}\"", this.UsrCad_rin)
-                .AppendFormat("\"DtCad_rin\":\"{0}\"", this.DtCad_rin)
-                .AppendFormat("\"UsrAlt_rin\":\"{0}\"", this.UsrAlt_rin)
-                .AppendFormat("\"DtAlt_rin\":\"{0}\"", this.DtAlt_rin)
-                .AppendFormat("\"Ativo_rin\":{0}", this.Ativo_rin.ToString())
-                .AppendFormat("\"TipoRegra_rin\":{0}", this.TipoRegra_rin.ToString())
+                .AppendFormat(",\"DescRegraInad_rin\":\"{0}\"", this.DescRegraInad_rin)
+                .AppendFormat(",\"NumInt_rin\":\"{0}\"", this.NumInt_rin)
+                .AppendFormat(",\"UsrCad_rin\":\"{0}\"", this.UsrCad_rin)
+                .AppendFormat(",\"DtCad_rin\":\"{0}\"", this.DtCad_rin)
+                .AppendFormat(",\"UsrAlt_rin\":\"{0}\"", this.UsrAlt_rin)
+                .AppendFormat(",\"DtAlt_rin\":\"{0}\"", this.DtAlt_rin)
+                .AppendFormat(",\"Ativo_rin\":{0}", this.Ativo_rin.ToString())
+                .AppendFormat(",\"TipoRegra_rin\":{0}", this.TipoRegra_rin.ToString())
                 .Append("}");
 
             return sbResult.ToString();

@@ -74,8 +74,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Written without separators or escaping, so embedded quotes in JSON_ric pass into the
-        /// output as they are.
+        /// Written without escaping, so embedded quotes in JSON_ric pass into the output as they
+        /// are.
         /// </summary>
         public override string ToString()
         {
@@ -84,12 +84,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             sbResult
                 .Append("{")
                 .AppendFormat("\"Id_ric\":{0}", this.Id_ric)
-                .AppendFormat("\"IdRin_ric\":\"{0}\"", this.IdRin_ric)
-                .AppendFormat("\"JSON_ric\":\"{0}\"", this.JSON_ric)
-                .AppendFormat("\"UsrCad_ric\":\"{0}\"", this.UsrCad_ric)
-                .AppendFormat("\"DtCad_ric\":\"{0}\"", this.DtCad_ric)
-                .AppendFormat("\"UsrAlt_ric\":\"{0}\"", this.UsrAlt_ric)
-                .AppendFormat("\"DtAlt_ric\":\"{0}\"", this.DtAlt_ric)
+                .AppendFormat(",\"IdRin_ric\":\"{0}\"", this.IdRin_ric)
+                .AppendFormat(",\"JSON_ric\":\"{0}\"", this.JSON_ric)
+                .AppendFormat(",\"UsrCad_ric\":\"{0}\"", this.UsrCad_ric)
+                .AppendFormat(",\"DtCad_ric\":\"{0}\"", this.DtCad_ric)
+                .AppendFormat(",\"UsrAlt_ric\":\"{0}\"", this.UsrAlt_ric)
+                .AppendFormat(",\"DtAlt_ric\":\"{0}\"", this.DtAlt_ric)
                 .Append("}");
 
             return sbResult.ToString();
