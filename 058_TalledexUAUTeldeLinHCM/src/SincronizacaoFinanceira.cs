@@ -191,16 +191,15 @@ namespace Talledex.UAU.TeldeLin.HCM
 
 			AddLog($"Confirmando pendência - IDPROC {idproc} | Empresa HCM {numemp}", false, false, false);
 
-			// Atualiza totalizador
-			AdicioneContador(Int32.Parse(numemp), true, idPendencias.Count);
-
 			// Status "C" is sent for every id of the lot in a single call.
 			var ws = Webservice.ConfirmarPendencias(idPendencias.Select(x => new integracoesConfirmarPendenciasInPendencia() { id = x, status = "C" }).ToArray(), ref erroLog);
-			if (String.IsNullOrWhiteSpace(ws.erroExecucao))
+			// The lot is kept when at least one of its ids was not rejected with status "E",
+			// whether or not the reply lists the accepted ids.
+			if (String.IsNullOrWhiteSpace(ws.erroExecucao) && idPendencias.Any(id => ws.pendencia == null || !ws.pendencia.Any(x => x.id == id && x.status == "E")))
 			{
-				// The lot is kept when at least one of its ids was not rejected with status "E",
-				// whether or not the reply lists the accepted ids.
-				return idPendencias.Any(id => ws.pendencia == null || !ws.pendencia.Any(x => x.id == id && x.status == "E"));
+				// Atualiza totalizador
+				AdicioneContador(Int32.Parse(numemp), true, idPendencias.Count);
+				return true;
 			}
 
 			return false;
