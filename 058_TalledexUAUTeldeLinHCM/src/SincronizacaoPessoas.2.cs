@@ -374,7 +374,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                 msg += $"\r\n\tErro: {exc.Message} - {exc.Source}";
 
                 if (exc.InnerException != null)
-                    msg += $"\r\n\tInnerException: {exc.InnerException.Message} - {exc.Source}";
+                    msg += $"\r\n\tInnerException: {exc.InnerException.Message} - {exc.InnerException.Source}";
 
                 AddLog(msg, true, false, false);
             }

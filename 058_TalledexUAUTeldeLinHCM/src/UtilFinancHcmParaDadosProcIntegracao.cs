@@ -201,7 +201,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                 erroMsg += $"\r\n\t{ex.StackTrace}";
                 erroMsg += $"\r\n\tErro: {ex.Message} - {ex.Source}";
                 if (ex.InnerException != null)
-                    erroMsg += $"\r\n\tInnerException: {ex.InnerException.Message} - {ex.Source}";
+                    erroMsg += $"\r\n\tInnerException: {ex.InnerException.Message} - {ex.InnerException.Source}";
                 erroLog.AppendLog(erroMsg);
                 return erroLog.ToString();
             }
