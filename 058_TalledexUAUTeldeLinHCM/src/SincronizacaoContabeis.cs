@@ -255,7 +255,7 @@ internal class SincronizacaoContabeis : SincronizadorHCM, ISincronizacaoContabei
 
         // Status "E" on any returned pendency, or any execution error text, makes the whole
         // confirmation count as failed.
-        var pendenciasConfirmar = result.pendencia.Where(x => x.status == "E").ToList();
+        var pendenciasConfirmar = result.pendencia?.Where(x => x.status == "E").ToList() ?? new List<integracoesConfirmarPendenciasOutPendencia>();
         var confirmaPendencias = false;
         if (!string.IsNullOrEmpty(result.erroExecucao) || pendenciasConfirmar.Any())
         {

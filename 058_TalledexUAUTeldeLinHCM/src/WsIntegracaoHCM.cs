@@ -368,6 +368,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
             // "OK" and the no-results text are normal replies; any other non-empty message is
             // reported as a warning.
+            if (resultado.ocorrencia != null)
             foreach (var item in resultado.ocorrencia.Where(x => !string.IsNullOrEmpty(x.mensagem) && x.mensagem != "OK" && x.mensagem != "Não houve resultados para esta consulta."))
             {
                 log.AppendFormat("\t[ATENCAO] Consulta da tabela {0} retornou a seguinte mensagem. \r\n\t\tMensagem: {1}\r\n", item.tabela, item.mensagem);
@@ -419,6 +420,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
             // Status "-1" is a rejection with a message from the service; the title number is read
             // from the first attribution, so each record must have at least one.
+            if (resultado.registro != null)
             foreach (var item in resultado.registro.Where(x => x.status == "-1"))
             {
                 log.AppendFormat("\tNão foi possivel realizar confirmação do título = {0}. \r\n\t\tMensagem: {1}\r\n", item.atribuicao[0].valor, item.mensagem);
@@ -427,6 +429,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
             // Status "0" is reported as a pending record not found in the HCM, with a fixed
             // message.
+            if (resultado.registro != null)
             foreach (var item in resultado.registro.Where(x => x.status == "0"))
             {
                 log.AppendFormat("\tNão foi possivel realizar confirmação do título = {0}. \r\n\t\tMensagem: {1}\r\n", item.atribuicao[0].valor, "Pendencia não Encontrada no HCM");
