@@ -179,16 +179,16 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                     if (!string.IsNullOrEmpty(regraEntity.De) && string.IsNullOrEmpty(regraEntity.Ate))
                                     {
                                         // The Intermediacao variant measures age from DataPror_Prc
-                                        // instead of Data_Prc and reads its Value directly.
-                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De)).ToList();
+                                        // instead of Data_Prc, or from Data_Prc when it is null.
+                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= int.Parse(regraEntity.De)).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                     {
-                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate)).ToList();
+                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= int.Parse(regraEntity.Ate)).ToList();
                                     }
                                     else
                                     {
-                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De) && (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate)).ToList();
+                                        parcelasEmAtraso = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= int.Parse(regraEntity.De) && (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= int.Parse(regraEntity.Ate)).ToList();
                                     }
                                 }
                                 break;
@@ -249,7 +249,8 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
 
                             // Compares the number of days between the debtor's DataNascimento and
                             // the instalment date against the fixed threshold 6574. For
-                            // Intermediacao the later date is DataPror_Prc.
+                            // Intermediacao the later date is DataPror_Prc, or Data_Prc when it
+                            // is null.
                             case (byte)ERegraFiltroBase.FiltrarPorIdadeTitulo:
                                 if (regraEntity.Codigo_Referencia == (int)ECodigoReferenciaMov.Titulo)
                                 {
@@ -257,7 +258,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 }
                                 else if (regraEntity.Codigo_Referencia == (int)ECodigoReferenciaMov.Intermediacao)
                                 {
-                                    parcelasEmAtraso = parcelasEmAtraso.Where(p => (p.DataPror_Prc.Value.Date - p.DataNascimento.Date).TotalDays >= 6574).ToList();
+                                    parcelasEmAtraso = parcelasEmAtraso.Where(p => ((p.DataPror_Prc ?? p.Data_Prc).Date - p.DataNascimento.Date).TotalDays >= 6574).ToList();
                                 }
                                 break;
 
@@ -351,21 +352,21 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                     {
                                         // For Intermediacao, the instalment with the earliest
                                         // DataPror_Prc in range is kept, one per customer.
-                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De))
-                                                            .OrderBy(s => s.DataPror_Prc).GroupBy(p => p.Cliente_CVen)
+                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= int.Parse(regraEntity.De))
+                                                            .OrderBy(s => s.DataPror_Prc ?? s.Data_Prc).GroupBy(p => p.Cliente_CVen)
                                                             .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                     {
-                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate))
-                                                            .OrderBy(s => s.DataPror_Prc).GroupBy(p => p.Cliente_CVen)
+                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= int.Parse(regraEntity.Ate))
+                                                            .OrderBy(s => s.DataPror_Prc ?? s.Data_Prc).GroupBy(p => p.Cliente_CVen)
                                                             .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else
                                     {
-                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De)
-                                                                 && (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate))
-                                                            .OrderBy(s => s.DataPror_Prc).GroupBy(p => p.Cliente_CVen)
+                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= int.Parse(regraEntity.De)
+                                                                 && (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= int.Parse(regraEntity.Ate))
+                                                            .OrderBy(s => s.DataPror_Prc ?? s.Data_Prc).GroupBy(p => p.Cliente_CVen)
                                                             .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                 }
@@ -476,21 +477,21 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 {
                                     if (!string.IsNullOrEmpty(regraEntity.De) && string.IsNullOrEmpty(regraEntity.Ate))
                                     {
-                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De))
-                                                            .OrderBy(s => s.DataPror_Prc.Value).GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
+                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= int.Parse(regraEntity.De))
+                                                            .OrderBy(s => s.DataPror_Prc ?? s.Data_Prc).GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
                                                             .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else if (string.IsNullOrEmpty(regraEntity.De) && !string.IsNullOrEmpty(regraEntity.Ate))
                                     {
-                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate))
-                                                            .OrderBy(s => s.DataPror_Prc.Value).GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
+                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= int.Parse(regraEntity.Ate))
+                                                            .OrderBy(s => s.DataPror_Prc ?? s.Data_Prc).GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
                                                             .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                     else
                                     {
-                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays >= int.Parse(regraEntity.De)
-                                                                 && (DateTime.Now.Date - p.DataPror_Prc.Value.Date).TotalDays <= int.Parse(regraEntity.Ate))
-                                                            .OrderBy(s => s.DataPror_Prc.Value).GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
+                                        parcelasFiltradas = parcelasEmAtraso.Where(p => (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays >= int.Parse(regraEntity.De)
+                                                                 && (DateTime.Now.Date - (p.DataPror_Prc ?? p.Data_Prc).Date).TotalDays <= int.Parse(regraEntity.Ate))
+                                                            .OrderBy(s => s.DataPror_Prc ?? s.Data_Prc).GroupBy(p => new { p.Empresa_prc, p.Obra_Prc, p.NumVend_prc })
                                                             .Select(p => p.FirstOrDefault()).ToList();
                                     }
                                 }
