@@ -1508,7 +1508,9 @@ WHERE r.RowNum > 1;
             {
                 var dias = filtro["MaiorNaNDias"] as Tuple<int, int>;
                 dataInicial = dias.Item1;
-                dataFinal = dias.Item2;
+                // With a start, the end is checked per sale on its most overdue instalment
+                // (AplicarFiltroSimplesInclusao), so the rows past the end must stay here.
+                dataFinal = dias.Item1 > 0 ? 0 : dias.Item2;
             }
             else if (filtro.ContainsKey("DiasAtraso"))
             {
