@@ -115,7 +115,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                 var serviceControleSPC = uow.NewService<IRegrasInadimplenciaService>();
                 var pesquisa = new Dictionary<string, object>();
                 var listParcelas = FabricaServicos.CriarInstanciaObjeto<List<IParcelaEmAtrasoDTO>>();
-                if (filtro.Regra == null)
+                if (filtro.Regra == null || filtro.Regra.Id_rin == 0)
                 {
                     pesquisa.Add("ChaveEmpObra", filtro.EmpresaObra);
                     // Only one delay criterion is sent: N-to-N days wins over N-or-more, which
@@ -218,7 +218,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                     // check further down is reached.
                     var regraConfigurada = serviceControleSPC.ConsultarRegraConfiguracaoInadimplencia(filtro.Regra.Id_rin);
 
-                    if (regraConfigurada == null)
+                    if (filtro.Regra.Id_rin != 0 && regraConfigurada == null)
                     {
                         return new List<IParcelaEmAtrasoDTO>();
                     }
