@@ -197,9 +197,9 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
 
         public void GerarPlanilhaModelo(string caminho)
         {
-            // Saving into a FileInfo path that already holds a workbook would add sheets with the
-            // same names. The caller is expected to pass a new or removed file.
-            using (var p = new ExcelPackage(new FileInfo(caminho)))
+            // The package starts empty, so a file already at the path is replaced when it is
+            // saved.
+            using (var p = new ExcelPackage())
             {
                 // Aba de Grupos
                 ExcelWorksheet wsGrupos = p.Workbook.Worksheets.Add("Grupo_De_Cobranca");
@@ -275,7 +275,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
 
                 wsObras.Cells.AutoFitColumns();
 
-                p.Save();
+                p.SaveAs(new FileInfo(caminho));
             }
         }
 
@@ -298,9 +298,9 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
                 {
                     var wsGrupo = package.Workbook.Worksheets["Grupo_De_Cobranca"];
                     // LastRowUsed is limited to columns 1 to 4, so formatting or data beyond
-                    // column D does not extend the scan. Dimension is null on a completely empty
-                    // sheet, and this line dereferences it.
-                    int numUltimaLinha = wsGrupo.Dimension.End.LastRowUsed(wsGrupo, 1, 4);
+                    // column D does not extend the scan. A completely empty sheet has no
+                    // Dimension and yields no rows.
+                    int numUltimaLinha = wsGrupo.Dimension == null ? 0 : wsGrupo.Dimension.End.LastRowUsed(wsGrupo, 1, 4);
 
 
                     ret.AddRange(ExtraiDadosCessaoRecebiveisGrupoCobranca(
@@ -316,7 +316,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
                     var wsObras = package.Workbook.Worksheets["Vinculos_Obras"];
                     // The same as for the group sheet, with the scan limited to columns 1 to 7 (A
                     // to G).
-                    int numUltimaLinha = wsObras.Dimension.End.LastRowUsed(wsObras, 1, 7);
+                    int numUltimaLinha = wsObras.Dimension == null ? 0 : wsObras.Dimension.End.LastRowUsed(wsObras, 1, 7);
 
                     dadosArquivoObra.AddRange(ExtraiDadosCessaoRecebiveisGrupoCobrancaObra(
                            wsObras,
