@@ -186,9 +186,11 @@ Partial Public Class GerFluxoDeCaixa
             If InStr(";1;4;5;9;", ";" & statusPersonalizacao & ";") > 0 Then
                 quantidadeIncremento = CInt(CDbl(configuracoesUAU.ConsultaConfigEmpresa(codigoEmpresa, "WMesesContaTributo", "")))
                 If quantidadeIncremento > 0 Then
-                    ' A positive setting gets one extra month, so 3 becomes 4. A negative value is
-                    ' kept and moves the base date back.
+                    ' A positive setting gets one extra month, so 3 becomes 4. Zero or a negative
+                    ' value leaves the base date unchanged.
                     quantidadeIncremento += 1
+                Else
+                    quantidadeIncremento = 0
                 End If
             End If
 

@@ -34,6 +34,8 @@ Partial Public Class GerVenda
                     ' This adds one month on top of the setting. For example, a setting of 2
                     ' gives 3, so a base date of 15/01 becomes 15/04.
                     qtMeses += +1
+                Else
+                    qtMeses = 0
                 End If
             End If
 
