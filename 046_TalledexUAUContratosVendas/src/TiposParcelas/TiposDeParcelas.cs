@@ -337,8 +337,7 @@ namespace Talledex.UAU.ContratosVendas.TiposParcelas
                     // found for it, before the type row itself is updated.
                     if(parcelas.AtInat_par == 1)
                     {
-                        var empresa = svcTipoParcelas.ConsultarConfigCapVendaEmpresa(parcelas.Tipo_par);
-                        svcTipoParcelas.LimpaCampoConfigCapEmpresa(empresa);
+                        svcTipoParcelas.LimpaCampoConfigCapEmpresa(parcelas.Tipo_par);
                     }
 
                     svcTipoParcelas.AlterarParcelas(parcelas);
@@ -443,8 +442,7 @@ namespace Talledex.UAU.ContratosVendas.TiposParcelas
                     }
 
                     // The company setting is cleared only when the lookup returns a non-empty
-                    // value. Here the code is passed in, whereas AlterarParcelas passes the lookup
-                    // result.
+                    // value. The code is passed in, as in AlterarParcelas.
                     if (!string.IsNullOrEmpty(svcTipoParcelas.ConsultarConfigCapVendaEmpresa(tipoParcela)))
                     {
                         svcTipoParcelas.LimpaCampoConfigCapEmpresa(tipoParcela);
