@@ -102,6 +102,31 @@ namespace Backend.Tests
                 Assert.Equal("Banco 29002 False ", lida.Nome_int + " " + lida.Ativo_int + " " + lida.DataAlt_int);
             }
         }
+
+        [Fact]
+        public void AStandardHistoryIsInsertedWithItsOwnTextCode()
+        {
+            using (var c = _db.Open())
+            {
+                new SqlCommand("CREATE TABLE [HistoricoPadrao] ([Codigo_cger] VARCHAR(30) NOT NULL PRIMARY KEY, [Desc_cger] VARCHAR(300) NULL, [Anexos_Cger] TINYINT NULL,\n" +
+                    "  [UsrCad_cger] VARCHAR(8) NULL, [DataCad_cger] DATETIME NULL, [Tipo_cger] TINYINT NULL)", c).ExecuteNonQuery();
+                c.Insert(new HistoricoPadrao { Codigo_cger = "H29001", Desc_cger = "Pagamento", UsrCad_cger = "ana", DataCad_cger = new DateTime(2024, 5, 1) });
+                Assert.Equal("Pagamento", c.Get<HistoricoPadrao>("H29001").Desc_cger);
+            }
+        }
+
+        [Fact]
+        public void ASaleTaxInsertedAsItsInterfaceGoesToTheSaleTaxTable()
+        {
+            using (var c = _db.Open())
+            {
+                new SqlCommand("CREATE TABLE [VendaImposto] ([Empresa_vimp] SMALLINT NOT NULL, [Obra_vimp] VARCHAR(5) NOT NULL, [NumVend_vimp] INT NOT NULL, [CodDescCon_vimp] VARCHAR(5) NOT NULL,\n" +
+                    "  [CAP_vimp] VARCHAR(30) NULL, [ValBase_vimp] NUMERIC(18,6) NULL, [PorcImposto_vimp] NUMERIC(18,6) NULL, [ValImposto_vimp] NUMERIC(18,6) NULL,\n" +
+                    "  [HistLanc_vimp] VARCHAR(500) NULL, PRIMARY KEY ([CodDescCon_vimp], [Empresa_vimp], [NumVend_vimp], [Obra_vimp]))", c).ExecuteNonQuery();
+                Assert.Equal(1, c.InsertBulk(new IVendaImposto[] { new VendaImposto { Empresa_vimp = 1, Obra_vimp = "OB01", NumVend_vimp = 29001, CodDescCon_vimp = "ISS", CAP_vimp = "1.01" } }));
+                Assert.Equal("1.01", c.Get<VendaImposto>(new { Empresa_vimp = (short)1, Obra_vimp = "OB01", NumVend_vimp = 29001, CodDescCon_vimp = "ISS" }).CAP_vimp);
+            }
+        }
     }
 
     /// <summary>The tables of the data layer tests, created once on the stand-in.</summary>
