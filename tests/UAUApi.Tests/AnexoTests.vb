@@ -281,6 +281,25 @@ Public Class AnexoTests
     End Sub
 
     ''' <summary>
+    ''' A folder pattern whose linked field has a suffix and is followed by a typed folder is read back as two items: the file is
+    ''' linked in the field's folder with its suffix and, below it, the typed folder.
+    ''' </summary>
+    <Fact>
+    Public Sub PadraoDePastaComSufixoSeguidoDePastaDigitada()
+        api.PastaDeAnexos()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('FOTOS17102', 'Pessoas', 'Anexos_pes', '', '[Cod_pes]')")
+        api.Executar("INSERT INTO ArquivoCategoriaGrupos (Nome_acg) VALUES ('Grupo 17102')")
+        api.Executar("INSERT INTO ArquivoVinculadoConfig (ChavePasta_avc, NumAcg_avc, Identificador_avc, OpcaoPasta_avc, OpcaoArquivo_avc) " &
+            "SELECT '[[0]]{[1]}{{Cod_pes}}x" & Path.DirectorySeparatorChar & "[[1]]{[0]}{{fotos}}', Num_acg, 'FOTOS17102', 0, 0 FROM ArquivoCategoriaGrupos WHERE Nome_acg = 'Grupo 17102'")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (17102, 'Rui')")
+
+        Assert.Equal("true", api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+            """,""nome"":""rosto17102"",""identificador"":""FOTOS17102 17102"",""usuario"":""U17102"",""extensaoImagem"":""png"",""origem"":1}"))
+
+        Assert.Equal("/17102x/fotos/rosto17102.png", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'FOTOS17102 17102'"))
+    End Sub
+
+    ''' <summary>
     ''' The SQL commands sent, each ended by a semicolon, are run one after the other; the last one is run too when no
     ''' semicolon ends it, as in the script Anexo/AtualizarVinculos answers when it is not to run it.
     ''' </summary>
