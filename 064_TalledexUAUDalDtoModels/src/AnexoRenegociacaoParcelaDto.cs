@@ -190,21 +190,98 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided only by comparing hash codes, not field by field. Objects of
-        /// different classes implementing the interface are equal whenever their GetHashCode
-        /// results match.
+        /// Equality compares, field by field, every property that GetHashCode combines. Objects of
+        /// different classes implementing the interface are compared through the same properties.
         /// </summary>
         public bool Equals(IAnexoRenegociacaoParcelaDto other)
         {
             if (other == null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return NumParc_Prc == other.NumParc_Prc
+                && Tipo_Prc == other.Tipo_Prc
+                && NumParcGer_Prc == other.NumParcGer_Prc
+                && Empresa_prc == other.Empresa_prc
+                && Obra_Prc == other.Obra_Prc
+                && NumVend_prc == other.NumVend_prc
+                && Data_Prc == other.Data_Prc
+                && Valor_Prc.Equals(other.Valor_Prc)
+                && Status_Prc == other.Status_Prc
+                && EmBanco_Prc == other.EmBanco_Prc
+                && Origem_Prc == other.Origem_Prc
+                && Cliente_Prc == other.Cliente_Prc
+                && DataPror_Prc == other.DataPror_Prc
+                && JurosParc_Prc.Equals(other.JurosParc_Prc)
+                && ComoParc_Prc == other.ComoParc_Prc
+                && IdxReaj_Prc == other.IdxReaj_Prc
+                && AmortParc_Prc == other.AmortParc_Prc
+                && BegEndParc_Prc == other.BegEndParc_Prc
+                && DtIdxParc_Prc == other.DtIdxParc_Prc
+                && DtJurParc_Prc == other.DtJurParc_Prc
+                && Cap_Prc == other.Cap_Prc
+                && TotParc_Prc == other.TotParc_Prc
+                && DtParc_Prc == other.DtParc_Prc
+                && ValorResiduo_Prc.Equals(other.ValorResiduo_Prc)
+                && GrupoIdx_Prc == other.GrupoIdx_Prc
+                && GrupoParc_Prc == other.GrupoParc_Prc
+                && StatusCbr_Prc == other.StatusCbr_Prc
+                && CapCorrecaoAtr_Prc == other.CapCorrecaoAtr_Prc
+                && CapJuros_Prc == other.CapJuros_Prc
+                && CapCorrecao_Prc == other.CapCorrecao_Prc
+                && CapMulta_Prc == other.CapMulta_Prc
+                && CapJurosAtr_Prc == other.CapJurosAtr_Prc
+                && CapAcrescimo_Prc == other.CapAcrescimo_Prc
+                && CapDesconto_Prc == other.CapDesconto_Prc
+                && Anexos_Prc == other.Anexos_Prc
+                && CapDescontoAntec_Prc == other.CapDescontoAntec_Prc
+                && CapTaxaBol_prc == other.CapTaxaBol_prc
+                && ValorTaxaBol_prc.Equals(other.ValorTaxaBol_prc)
+                && NumCtp_prc == other.NumCtp_prc
+                && OrigemCusta_prc == other.OrigemCusta_prc
+                && CobrarMulta_prc == other.CobrarMulta_prc
+                && CobrarJurosAtr_prc == other.CobrarJurosAtr_prc
+                && CobrarTxAdm_prc == other.CobrarTxAdm_prc
+                && CobrarImposto_prc == other.CobrarImposto_prc
+                && CobrarCorrecao_prc == other.CobrarCorrecao_prc
+                && CobrarCPMF_prc == other.CobrarCPMF_prc
+                && RepassarLocador_prc == other.RepassarLocador_prc
+                && ValDescontoCusta_prc.Equals(other.ValDescontoCusta_prc)
+                && CapDescontoCusta_prc == other.CapDescontoCusta_prc
+                && ValDescontoImposto_prc.Equals(other.ValDescontoImposto_prc)
+                && TotParcGrupo_prc == other.TotParcGrupo_prc
+                && DataCad_Prc == other.DataCad_Prc
+                && DtJurosComJuros_Prc == other.DtJurosComJuros_Prc
+                && Obs_Prc == other.Obs_Prc
+                && DataIniPeriodoAluguel_prc == other.DataIniPeriodoAluguel_prc
+                && CapRepasse_Prc == other.CapRepasse_Prc
+                && NumeroBanco_prc == other.NumeroBanco_prc
+                && ContaBanco_prc == other.ContaBanco_prc
+                && NumPcb_prc == other.NumPcb_prc
+                && DataSegJuros_prc == other.DataSegJuros_prc
+                && PorcSegJuros_prc.Equals(other.PorcSegJuros_prc)
+                && CarenciaAtraso_prc == other.CarenciaAtraso_prc
+                && CarenciaAtrasoCorrecao_prc == other.CarenciaAtrasoCorrecao_prc
+                && CobrarJurosProRata_prc == other.CobrarJurosProRata_prc
+                && TipoSeguro_prc == other.TipoSeguro_prc
+                && CobrarJurosProRataPrimeiroMes_prc == other.CobrarJurosProRataPrimeiroMes_prc
+                && CapDescontoCondicional_prc == other.CapDescontoCondicional_prc
+                && NumMdrPreferencial_prc == other.NumMdrPreferencial_prc
+                && Num_pcr == other.Num_pcr
+                && Empresa_pcr == other.Empresa_pcr
+                && Obra_pcr == other.Obra_pcr
+                && NumVend_pcr == other.NumVend_pcr
+                && Tipo_pcr == other.Tipo_pcr
+                && NumParc_pcr == other.NumParc_pcr
+                && NumParcGer_pcr == other.NumParcGer_pcr
+                && NumVhist_pcr == other.NumVhist_pcr
+                && TipoOrigem_pcr == other.TipoOrigem_pcr
+                && NumParcOrigem_pcr == other.NumParcOrigem_pcr
+                && NumParcGerOrigem_pcr == other.NumParcGerOrigem_pcr;
         }
 
         /// <summary>
-        /// Every property is chained into the hash, in declaration order. A property left out of
-        /// this chain is ignored by Equals, so a new property must be added here to count toward
+        /// Every property is chained into the hash, in declaration order. Equals compares the same
+        /// properties, so a new property must be added both here and there to count toward
         /// equality.
         /// </summary>
         public override int GetHashCode()

@@ -22,13 +22,14 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Null or foreign types give false. Otherwise, equal hashes mean equal.
+        /// Null or foreign types give false. Otherwise, the code and the description are compared.
         /// </summary>
         public bool Equals(ICategoriaPessoasEmailDto other)
         {
             if (other is null)
                 return false;
-            return GetHashCode() == other.GetHashCode();
+            return codigo_cger == other.codigo_cger
+                && Desc_cger == other.Desc_cger;
         }
 
         /// <summary>

@@ -10,8 +10,8 @@ namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
     /// Receivable instalment record used as a filter. The six properties marked
-    /// ExplicitKeyAttribute form its key. Every other field still takes part in the hash, and the
-    /// hash decides equality.
+    /// ExplicitKeyAttribute form its key. Every other field still takes part in the hash and in
+    /// equality.
     /// </summary>
     public class ContasReceberFiltro : IContasReceberFiltro
     {
@@ -247,7 +247,8 @@ namespace Talledex.UAU.Dal.Dto.Models
         /// <summary>
         /// Combines every property, key and non-key, into one value. Two rows with the same key but
         /// a different amount or status therefore hash differently and compare unequal. If a
-        /// property is added to the class, add it here too, or it will not affect equality.
+        /// property is added to the class, add it here and in Equals too, or it will not affect
+        /// equality.
         /// </summary>
         public override int GetHashCode()
         {
@@ -335,13 +336,85 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided only by comparing hash codes. Any two instances whose hashes match
-        /// count as equal, even if some field differs.
+        /// An instance of this class is compared field by field over every property hashed in
+        /// GetHashCode. Other implementations are compared through their hash values.
         /// </summary>
         public bool Equals(IContasReceber other)
         {
             if (other is null)
                 return false;
+            if (other is ContasReceberFiltro o)
+            {
+                return NumParc_Prc == o.NumParc_Prc
+                    && Tipo_Prc == o.Tipo_Prc
+                    && NumParcGer_Prc == o.NumParcGer_Prc
+                    && Empresa_prc == o.Empresa_prc
+                    && Obra_Prc == o.Obra_Prc
+                    && NumVend_prc == o.NumVend_prc
+                    && Data_Prc == o.Data_Prc
+                    && Valor_Prc.Equals(o.Valor_Prc)
+                    && Status_Prc == o.Status_Prc
+                    && EmBanco_Prc == o.EmBanco_Prc
+                    && Origem_Prc == o.Origem_Prc
+                    && Cliente_Prc == o.Cliente_Prc
+                    && DataPror_Prc == o.DataPror_Prc
+                    && JurosParc_Prc.Equals(o.JurosParc_Prc)
+                    && ComoParc_Prc == o.ComoParc_Prc
+                    && IdxReaj_Prc == o.IdxReaj_Prc
+                    && AmortParc_Prc == o.AmortParc_Prc
+                    && BegEndParc_Prc == o.BegEndParc_Prc
+                    && DtIdxParc_Prc == o.DtIdxParc_Prc
+                    && DtJurParc_Prc == o.DtJurParc_Prc
+                    && Cap_Prc == o.Cap_Prc
+                    && TotParc_Prc == o.TotParc_Prc
+                    && DtParc_Prc == o.DtParc_Prc
+                    && ValorResiduo_Prc.Equals(o.ValorResiduo_Prc)
+                    && GrupoIdx_Prc == o.GrupoIdx_Prc
+                    && GrupoParc_Prc == o.GrupoParc_Prc
+                    && StatusCbr_Prc == o.StatusCbr_Prc
+                    && CapCorrecaoAtr_Prc == o.CapCorrecaoAtr_Prc
+                    && CapJuros_Prc == o.CapJuros_Prc
+                    && CapCorrecao_Prc == o.CapCorrecao_Prc
+                    && CapMulta_Prc == o.CapMulta_Prc
+                    && CapJurosAtr_Prc == o.CapJurosAtr_Prc
+                    && CapAcrescimo_Prc == o.CapAcrescimo_Prc
+                    && CapDesconto_Prc == o.CapDesconto_Prc
+                    && Anexos_Prc == o.Anexos_Prc
+                    && CapDescontoAntec_Prc == o.CapDescontoAntec_Prc
+                    && CapTaxaBol_prc == o.CapTaxaBol_prc
+                    && ValorTaxaBol_prc.Equals(o.ValorTaxaBol_prc)
+                    && NumCtp_prc == o.NumCtp_prc
+                    && OrigemCusta_prc == o.OrigemCusta_prc
+                    && CobrarMulta_prc == o.CobrarMulta_prc
+                    && CobrarJurosAtr_prc == o.CobrarJurosAtr_prc
+                    && CobrarTxAdm_prc == o.CobrarTxAdm_prc
+                    && CobrarImposto_prc == o.CobrarImposto_prc
+                    && CobrarCorrecao_prc == o.CobrarCorrecao_prc
+                    && CobrarCPMF_prc == o.CobrarCPMF_prc
+                    && RepassarLocador_prc == o.RepassarLocador_prc
+                    && ValDescontoCusta_prc.Equals(o.ValDescontoCusta_prc)
+                    && CapDescontoCusta_prc == o.CapDescontoCusta_prc
+                    && ValDescontoImposto_prc.Equals(o.ValDescontoImposto_prc)
+                    && TotParcGrupo_prc == o.TotParcGrupo_prc
+                    && DataCad_Prc == o.DataCad_Prc
+                    && DtJurosComJuros_Prc == o.DtJurosComJuros_Prc
+                    && Obs_Prc == o.Obs_Prc
+                    && DataIniPeriodoAluguel_prc == o.DataIniPeriodoAluguel_prc
+                    && CapRepasse_Prc == o.CapRepasse_Prc
+                    && NumeroBanco_prc == o.NumeroBanco_prc
+                    && ContaBanco_prc == o.ContaBanco_prc
+                    && NumPcb_prc == o.NumPcb_prc
+                    && DataSegJuros_prc == o.DataSegJuros_prc
+                    && PorcSegJuros_prc.Equals(o.PorcSegJuros_prc)
+                    && CarenciaAtraso_prc == o.CarenciaAtraso_prc
+                    && CarenciaAtrasoCorrecao_prc == o.CarenciaAtrasoCorrecao_prc
+                    && CobrarJurosProRata_prc == o.CobrarJurosProRata_prc
+                    && TipoSeguro_prc == o.TipoSeguro_prc
+                    && CobrarJurosProRataPrimeiroMes_prc == o.CobrarJurosProRataPrimeiroMes_prc
+                    && CapDescontoCondicional_prc == o.CapDescontoCondicional_prc
+                    && NumMdrPreferencial_prc == o.NumMdrPreferencial_prc
+                    && VcpfStatus == o.VcpfStatus;
+            }
             return GetHashCode() == other.GetHashCode();
         }
         /// <summary>

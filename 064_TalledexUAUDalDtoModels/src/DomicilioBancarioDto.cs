@@ -77,7 +77,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Compares the hash codes, so the fields hashed in GetHashCode are what decide equality.
+        /// Compares, field by field, exactly the fields hashed in GetHashCode.
         /// </summary>
         public bool Equals(IDomicilioBancarioDto other)
         {
@@ -86,13 +86,31 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Agencia == other.Agencia
+                && Banco == other.Banco
+                && Cnpj == other.Cnpj
+                && CodigoCedente == other.CodigoCedente
+                && Conta == other.Conta
+                && ConvenioCobranca == other.ConvenioCobranca
+                && DvAgencia == other.DvAgencia
+                && DvConta == other.DvConta
+                && Justificativa == other.Justificativa
+                && NumPcb == other.NumPcb
+                && EmpresaPcb == other.EmpresaPcb
+                && DescrPcb == other.DescrPcb
+                && CarteiraPcb == other.CarteiraPcb
+                && RazaoSocial == other.RazaoSocial
+                && ReferenciaExterna == other.ReferenciaExterna
+                && TipoOperacao == other.TipoOperacao
+                && IdPadraoCobranca == other.IdPadraoCobranca
+                && IdEmpresa == other.IdEmpresa
+                && idSpe == other.idSpe;
         }
 
         /// <summary>
         /// Covers every property, including the unserialized billing-pattern and company ids, so
         /// two records serialized identically can still compare unequal. A new property must be
-        /// hashed here to count in equality.
+        /// hashed here and compared in Equals to count in equality.
         /// </summary>
         public override int GetHashCode()
         {

@@ -23,8 +23,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided by comparing hash codes, so it depends on the cast of other to
-        /// IDataBase.
+        /// Equality is decided by comparing every field hashed below.
         /// </summary>
         public bool Equals(IDreDto other)
         {
@@ -33,7 +32,12 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
 
             // Compare os valores
-            return GetHashCode() == ((IDataBase) other).GetHashCode();
+            return EMPRESA == other.EMPRESA
+                && OBRA == other.OBRA
+                && ITEM == other.ITEM
+                && DATA_PAGAMENTO == other.DATA_PAGAMENTO
+                && CAP == other.CAP
+                && Desc_cger == other.Desc_cger;
         }
 
         /// <summary>

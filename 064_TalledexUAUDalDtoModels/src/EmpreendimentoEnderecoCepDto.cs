@@ -8,8 +8,8 @@ using System.Runtime.Serialization;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Maps to the LogBairro table through the Dapper Table attribute; equality is decided only by
-    /// the content hash computed below.
+    /// Maps to the LogBairro table through the Dapper Table attribute; equality compares the
+    /// properties hashed below.
     /// </summary>
     [Table("LogBairro")]
     [DataContract]
@@ -42,9 +42,20 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             if (other is null)
                 return false;
-            // Equality rests on the hash alone. Another implementation of the interface is judged
-            // by its own GetHashCode, not by this one.
-            return this.GetHashCode() == other.GetHashCode();
+            // Compares every property that GetHashCode combines (NumEndereco, hashed twice there,
+            // is compared once).
+            return Cep == other.Cep
+                && Bairro == other.Bairro
+                && NumBairro == other.NumBairro
+                && Cidade == other.Cidade
+                && NumCidade == other.NumCidade
+                && NumMcee == other.NumMcee
+                && NumPcb == other.NumPcb
+                && Complemento == other.Complemento
+                && NumEndereco == other.NumEndereco
+                && Logradouro == other.Logradouro
+                && NumLogradouro == other.NumLogradouro
+                && Uf == other.Uf;
         }
 
         /// <summary>

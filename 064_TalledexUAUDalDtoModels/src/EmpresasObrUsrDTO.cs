@@ -25,8 +25,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided by comparing hash codes, so it depends on the cast of other to
-        /// IDataBase.
+        /// Equality is decided by comparing every field hashed below.
         /// </summary>
         public bool Equals(IEmpresasObrUsrDTO other)
         {
@@ -35,7 +34,10 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
 
             // Compare os valores
-            return GetHashCode() == ((IDataBase) other).GetHashCode();
+            return Emp_uo == other.Emp_uo
+                && Desc_emp == other.Desc_emp
+                && CGC_emp == other.CGC_emp
+                && NomeFantasia_emp == other.NomeFantasia_emp;
         }
 
         /// <summary>

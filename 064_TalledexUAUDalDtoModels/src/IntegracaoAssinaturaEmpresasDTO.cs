@@ -26,8 +26,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided by comparing hash codes, so it depends on the cast of other to
-        /// IDataBase.
+        /// Equality is decided by comparing every field hashed below.
         /// </summary>
         public bool Equals(IIntegracaoAssinaturaEmpresasDTO other)
         {
@@ -36,7 +35,10 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
 
             // Compare os valores
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            return CodigoEmp_iae == other.CodigoEmp_iae
+                && Desc_emp == other.Desc_emp
+                && CGC_emp == other.CGC_emp
+                && PermiteAlterarAssEnvio_iae == other.PermiteAlterarAssEnvio_iae;
         }
 
         /// <summary>

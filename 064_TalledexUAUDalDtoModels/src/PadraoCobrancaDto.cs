@@ -9,7 +9,7 @@ namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
     /// Maps to the LogUAU.PadraoCobranca table through the Dapper Table attribute; equality below
-    /// depends only on the content hash.
+    /// compares the same properties that feed the content hash.
     /// </summary>
     [Table("LogUAU.PadraoCobranca")]
     [DataContract]
@@ -48,9 +48,25 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             if (other is null)
                 return false;
-            // Only hashes are compared. Another IRetornoDadosPadraoCobrancaDto implementation is
-            // equal when its own GetHashCode gives the same int.
-            return this.GetHashCode() == other.GetHashCode();
+            // Compares, field by field, every property hashed in GetHashCode.
+            return Agencia == other.Agencia
+                && BoletoHibrido == other.BoletoHibrido
+                && Carteira == other.Carteira
+                && Cnpj == other.Cnpj
+                && CodBanco == other.CodBanco
+                && CodigoEmpresa == other.CodigoEmpresa
+                && Conta == other.Conta
+                && DescBanco == other.DescBanco
+                && DescConta == other.DescConta
+                && DescPadraoCobranca == other.DescPadraoCobranca
+                && DescricaoEmpresa == other.DescricaoEmpresa
+                && DescTipoCobranca == other.DescTipoCobranca
+                && ImprimirBoleto == other.ImprimirBoleto
+                && IntermediarioDigital == other.IntermediarioDigital
+                && NumPadraoCobranca == other.NumPadraoCobranca
+                && Status == other.Status
+                && TipoCobranca == other.TipoCobranca
+                && UsaPix == other.UsaPix;
         }
 
         /// <summary>
@@ -60,7 +76,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         public override int GetHashCode()
         {
             // Fields are listed alphabetically. When a property is added to the class, it must
-            // also be hashed here, or it will play no part in equality.
+            // also be hashed here and compared in Equals, or it will play no part in equality.
             var hash = HashCode.Start;
             hash = hash.Hash(Agencia);
             hash = hash.Hash(BoletoHibrido);

@@ -6,8 +6,8 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Billing default for a company, project and bank account. Equality rests only on the hash of
-    /// all fields, descriptions and the audit user and date included.
+    /// Billing default for a company, project and bank account. Equality compares all fields,
+    /// descriptions and the audit user and date included.
     /// </summary>
     public class PadraoCobrancaEmpresaObraCCorrenteDto : IEquatable<IPadraoCobrancaEmpresaObraCCorrenteDto>, IPadraoCobrancaEmpresaObraCCorrenteDto
     {
@@ -55,7 +55,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// The other side's hash is taken through IDataBase. Null other returns false before that.
+        /// Null other returns false. Otherwise every field hashed above is compared.
         /// </summary>
         public bool Equals(IPadraoCobrancaEmpresaObraCCorrenteDto other)
         {
@@ -63,7 +63,20 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return NumPcb_pot == other.NumPcb_pot
+                && Obra_pot == other.Obra_pot
+                && DescricaoObra == other.DescricaoObra
+                && TipoParc_pot == other.TipoParc_pot
+                && DescricaoPadraoCobranca == other.DescricaoPadraoCobranca
+                && Numero_banco == other.Numero_banco
+                && Agencia_banco == other.Agencia_banco
+                && Conta_banco == other.Conta_banco
+                && TipoCobrancaCbc == other.TipoCobrancaCbc
+                && CarteiraCbc == other.CarteiraCbc
+                && Empresa_pot == other.Empresa_pot
+                && DescricaoEmpresa == other.DescricaoEmpresa
+                && UsrCad_pot == other.UsrCad_pot
+                && DataCad_pot == other.DataCad_pot;
         }
     }
 }

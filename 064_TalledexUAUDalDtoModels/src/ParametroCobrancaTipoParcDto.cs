@@ -45,8 +45,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Null other is rejected first. Otherwise equality is decided only by the two hash codes
-        /// matching.
+        /// Null other is rejected first. Otherwise all ten fields hashed above are compared.
         /// </summary>
         public bool Equals(IParametroCobrancaTipoParcDto other)
         {
@@ -54,7 +53,16 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return EmpresaBD == other.EmpresaBD
+                && DescricaoEmpresa == other.DescricaoEmpresa
+                && Obra == other.Obra
+                && DescricaoObra == other.DescricaoObra
+                && Banco == other.Banco
+                && NumeroAgencia == other.NumeroAgencia
+                && Conta == other.Conta
+                && Descricao == other.Descricao
+                && NumeroPadrao == other.NumeroPadrao
+                && Carteira == other.Carteira;
         }
     }
 }

@@ -48,8 +48,8 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Equality is decided by comparing hash values only. Any other implementation of the
-        /// interface is compared through its own GetHashCode.
+        /// Equality compares, field by field, every property hashed in GetHashCode, for this class
+        /// and for any other implementation of the interface.
         /// </summary>
         public bool Equals(IParcelasFinanciamentoGeradasDto other)
         {
@@ -57,14 +57,34 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            // Two instances count as equal whenever their combined hashes match. Distinct values
-            // that happen to collide also compare as equal.
-            return GetHashCode() == other.GetHashCode();
+            return Empresa_pfg == other.Empresa_pfg
+                && descEmpresa == other.descEmpresa
+                && Obra_pfg == other.Obra_pfg
+                && descObra == other.descObra
+                && NumVend_pfg == other.NumVend_pfg
+                && NumParc_pfg == other.NumParc_pfg
+                && NumParcGer_pfg == other.NumParcGer_pfg
+                && cliente == other.cliente
+                && descCliente == other.descCliente
+                && Competencia_pfg == other.Competencia_pfg
+                && Tipo_pfg == other.Tipo_pfg
+                && DataVcto_pfg == other.DataVcto_pfg
+                && ValorParc_pfg == other.ValorParc_pfg
+                && DataCad_pfg == other.DataCad_pfg
+                && DataCalc_pfg == other.DataCalc_pfg
+                && UsrCad_pfg == other.UsrCad_pfg
+                && Valor_Prc == other.Valor_Prc
+                && ValorReaj == other.ValorReaj
+                && ValorFinAtual_pfg == other.ValorFinAtual_pfg
+                && ValorCorrecao == other.ValorCorrecao
+                && ValorJurosAtr == other.ValorJurosAtr
+                && ValorCorrecaoAtr == other.ValorCorrecaoAtr;
         }
 
         /// <summary>
         /// Every property feeds the hash, in a fixed order. Changing the order or the set of
-        /// properties changes both the hash values and which instances compare as equal.
+        /// properties changes the hash values; a property added here must also be compared in
+        /// Equals.
         /// </summary>
         public override int GetHashCode()
         {

@@ -46,7 +46,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Null other gives false. Otherwise only the hash codes are compared.
+        /// Null other gives false. Otherwise every field hashed above is compared.
         /// </summary>
         public bool Equals(IParcelasMeioRecebimentoEmpresaObraDto other)
         {
@@ -54,7 +54,16 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Num_Pmr == other.Num_Pmr
+                && NumMdr_Pmr == other.NumMdr_Pmr
+                && DescricaoMeioRecebimento == other.DescricaoMeioRecebimento
+                && TipoPar_Pmr == other.TipoPar_Pmr
+                && Empresa_Pmr == other.Empresa_Pmr
+                && DescricaoEmpresa == other.DescricaoEmpresa
+                && Obra_Pmr == other.Obra_Pmr
+                && DescricaoObra == other.DescricaoObra
+                && UsrCad_Pmr == other.UsrCad_Pmr
+                && DataCad_Pmr == other.DataCad_Pmr;
         }
     }
 }

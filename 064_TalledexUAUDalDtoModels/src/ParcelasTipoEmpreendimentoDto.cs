@@ -6,7 +6,7 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Instalment type code and description. Equality is by hash of both fields.
+    /// Instalment type code and description. Equality compares both fields.
     /// </summary>
     public class ParcelaDto : IEquatable<IParcelasDto>, IParcelasDto
     {
@@ -20,7 +20,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// A null other returns false before the hash is read.
+        /// A null other returns false; otherwise both fields are compared.
         /// </summary>
         public bool Equals(IParcelasDto other)
         {
@@ -28,7 +28,8 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Tipo_par == other.Tipo_par
+                && Descricao_par == other.Descricao_par;
         }
 
         public override int GetHashCode()
@@ -59,7 +60,9 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return NumConfigEmpreendimento_mcep == other.NumConfigEmpreendimento_mcep
+                && TipoPar_mcep == other.TipoPar_mcep
+                && Descricao_par == other.Descricao_par;
         }
 
         /// <summary>

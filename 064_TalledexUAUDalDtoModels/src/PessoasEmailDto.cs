@@ -29,7 +29,10 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Cod_pes == other.Cod_pes
+                && Nome_pes == other.Nome_pes
+                && Email_pes == other.Email_pes
+                && Fone_tel == other.Fone_tel;
         }
 
         /// <summary>

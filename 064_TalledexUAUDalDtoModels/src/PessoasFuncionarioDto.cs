@@ -6,8 +6,8 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Employee person record. Equality is hash-based over code, name, CPF, and registration number
-    /// and company.
+    /// Employee person record. Equality compares code, name, CPF, and registration number and
+    /// company.
     /// </summary>
     public class PessoasFuncionarioDto : IEquatable<IPessoasFuncionarioDto>, IPessoasFuncionarioDto
     {
@@ -31,7 +31,11 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Cod_pes == other.Cod_pes
+                && Nome_pes == other.Nome_pes
+                && Cpf_pes == other.Cpf_pes
+                && Num_capRH == other.Num_capRH
+                && Empresa_CapRH == other.Empresa_CapRH;
         }
 
         /// <summary>

@@ -22,7 +22,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Only hash codes are compared after the null check.
+        /// After the null check, every field hashed below is compared.
         /// </summary>
         public bool Equals(IPlanoIndexadorAnaliseCarteiraDTO other)
         {
@@ -30,7 +30,11 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return ChaveVenda == other.ChaveVenda
+                && GrupoIdx_pidx == other.GrupoIdx_pidx
+                && Data_pidx == other.Data_pidx
+                && IdxReaj_pidx == other.IdxReaj_pidx
+                && Descr_idx == other.Descr_idx;
         }
 
         /// <summary>

@@ -62,8 +62,8 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// A null other returns false. Otherwise only the two hash codes decide, with no per-field
-        /// comparison.
+        /// A null other returns false. Otherwise every field hashed below is compared; the double
+        /// totals use Equals, as the hash does.
         /// </summary>
         public bool Equals(IRecebidasEmpresaObraDto other)
         {
@@ -71,14 +71,50 @@ namespace Talledex.UAU.Dal.Dto.Models
             {
                 return false;
             }
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            return chavedaparcela == other.chavedaparcela
+                && Descricao_par == other.Descricao_par
+                && data_rec == other.data_rec
+                && ParcType_Rec == other.ParcType_Rec
+                && datavenci_rec == other.datavenci_rec
+                && status_rec == other.status_rec
+                && ValoresRecebidos == other.ValoresRecebidos
+                && chavevenda == other.chavevenda
+                && Valor_Total_Parcela.Equals(other.Valor_Total_Parcela)
+                && Total_Confirmado.Equals(other.Total_Confirmado)
+                && Total_N_Confirmado.Equals(other.Total_N_Confirmado)
+                && Total_Descontos.Equals(other.Total_Descontos)
+                && Total_Custas.Equals(other.Total_Custas)
+                && Total_Desconto_Impostos.Equals(other.Total_Desconto_Impostos)
+                && Total_Principal.Equals(other.Total_Principal)
+                && Valor_Total_Juros_Real.Equals(other.Valor_Total_Juros_Real)
+                && Valor_Total_Correcao.Equals(other.Valor_Total_Correcao)
+                && Valor_Total_Multa.Equals(other.Valor_Total_Multa)
+                && Valor_Total_Juros.Equals(other.Valor_Total_Juros)
+                && Valor_Total_Acrescimos.Equals(other.Valor_Total_Acrescimos)
+                && Valor_Total_Correcao_Atraso.Equals(other.Valor_Total_Correcao_Atraso)
+                && Valor_Total_Taxa_Boleto.Equals(other.Valor_Total_Taxa_Boleto)
+                && Valor_Desconto_Adiantamento.Equals(other.Valor_Desconto_Adiantamento)
+                && Valor_Recebido.Equals(other.Valor_Recebido)
+                && idxreaj_rec == other.idxreaj_rec
+                && grupoidx_rec == other.grupoidx_rec
+                && dtidxparc_rec == other.dtidxparc_rec
+                && dtcalreaj_rec == other.dtcalreaj_rec
+                && amortparc_rec == other.amortparc_rec
+                && dtjurparc_rec == other.dtjurparc_rec
+                && begendparc_rec == other.begendparc_rec
+                && descr_ctp == other.descr_ctp
+                && tiposeguro_rec == other.tiposeguro_rec
+                && Total_Desconto_Condicional.Equals(other.Total_Desconto_Condicional)
+                && descr_tv == other.descr_tv
+                && tipo_idx == other.tipo_idx
+                && Descr_idx == other.Descr_idx;
         }
 
         /// <summary>
         /// All 37 properties feed the hash, amounts and dates included. A single changed total
         /// makes two rows of the same instalment unequal. Because the properties are settable,
         /// don't change an instance while it serves as a key in a hashed collection. A new property
-        /// must be added here too, or equality will ignore it.
+        /// must be added here and in Equals too, or equality will ignore it.
         /// </summary>
         public override int GetHashCode()
         {

@@ -29,13 +29,19 @@ namespace Talledex.UAU.Dal.Dto.Models
         public override bool Equals(object obj) => Equals(obj as IRegistroRecVisEmpreenDto);
 
         /// <summary>
-        /// Equality is decided only by comparing hash codes, so a hash collision also counts as
-        /// equal.
+        /// Equality compares, field by field, every property hashed in GetHashCode.
         /// </summary>
         public bool Equals(IRegistroRecVisEmpreenDto other)
         {
             if (other == null) return false;
-            return this.GetHashCode() == other.GetHashCode();
+            return IdMapaConfigEmp == other.IdMapaConfigEmp
+                && DescricaoMapa == other.DescricaoMapa
+                && CnpjEmpreendimento == other.CnpjEmpreendimento
+                && NomeComercial == other.NomeComercial
+                && DtUltimaManutencao == other.DtUltimaManutencao
+                && StatusTransmissao == other.StatusTransmissao
+                && PayloadBodyCompleto == other.PayloadBodyCompleto
+                && ReferenciaExtEmpreendimento == other.ReferenciaExtEmpreendimento;
         }
 
         /// <summary>

@@ -49,9 +49,25 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Two instances count as equal when their combined hash codes match. Any field change
-            // that alters the hash therefore changes equality.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Two instances count as equal when every field hashed in GetHashCode matches.
+            return Num_rcc == other.Num_rcc
+                && RefExtEmpreendimento_rrc == other.RefExtEmpreendimento_rrc
+                && RefExtContrato_rrc == other.RefExtContrato_rrc
+                && DataCad_rrc == other.DataCad_rrc
+                && UserCad_rrc == other.UserCad_rrc
+                && TipoOperacao_rrc == other.TipoOperacao_rrc
+                && PayloadBody_rrc == other.PayloadBody_rrc
+                && PayloadResponse_rrc == other.PayloadResponse_rrc
+                && PayloadBodyCompleto_rrc == other.PayloadBodyCompleto_rrc
+                && Empresa_rrc == other.Empresa_rrc
+                && Obra_rrc == other.Obra_rrc
+                && NumVenda_rrc == other.NumVenda_rrc
+                && NumVendaHist_rrc == other.NumVendaHist_rrc
+                && ValTotDistrato_vdd == other.ValTotDistrato_vdd
+                && DataAssinatura_vdd == other.DataAssinatura_vdd
+                && NumMapa_mce == other.NumMapa_mce
+                && DataCancel_Vrec == other.DataCancel_Vrec
+                && Desc_cd == other.Desc_cd;
         }
 
         Type IDataBase.GetType()
@@ -79,7 +95,8 @@ namespace Talledex.UAU.Dal.Dto.Models
         public override int GetHashCode()
         {
             // Every property takes part in the hash, including the payload strings. Adding a
-            // property without adding it here leaves it out of both the hash and equality.
+            // property without adding it here and to Equals leaves it out of both the hash and
+            // equality.
             var hash = HashCode.Start
                 .Hash(Num_rcc)
                 .Hash(RefExtEmpreendimento_rrc)

@@ -118,8 +118,27 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Equality means equal combined hash codes, so only the fields hashed below decide it.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Only the fields hashed below decide equality, each compared in turn.
+            return PayloadBodyCompleto_rrdb == other.PayloadBodyCompleto_rrdb
+                && RefExtDomicilio_rrdb == other.RefExtDomicilio_rrdb
+                && PayloadBodyCompleto_rre == other.PayloadBodyCompleto_rre
+                && RefExtEmpreendimento_rre == other.RefExtEmpreendimento_rre
+                && PayloadBodyCompleto_rrpt == other.PayloadBodyCompleto_rrpt
+                && RefExtEmpreendimento_rrqt == other.RefExtEmpreendimento_rrqt
+                && PayloadBodyCompleto_rru == other.PayloadBodyCompleto_rru
+                && RefExtEmpreendimento_rru == other.RefExtEmpreendimento_rru
+                && PayloadBodyCompleto_rrc == other.PayloadBodyCompleto_rrc
+                && RefExtEmpreendimento_rrc == other.RefExtEmpreendimento_rrc
+                && Empresa_rrc == other.Empresa_rrc
+                && Obra_rrc == other.Obra_rrc
+                && NumVenda_rrc == other.NumVenda_rrc
+                && PayloadBodyCompleto_rpc == other.PayloadBodyCompleto_rpc
+                && RefExtEmpreendimento_rpc == other.RefExtEmpreendimento_rpc
+                && PayloadBodyCompleto_rrm == other.PayloadBodyCompleto_rrm
+                && cpf_pes == other.cpf_pes
+                && NumProdUnid_rru == other.NumProdUnid_rru
+                && NumPerUnid_rru == other.NumPerUnid_rru
+                && EmpresaUnid_rru == other.EmpresaUnid_rru;
         }
 
         Type IDataBase.GetType()

@@ -6,8 +6,7 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models
 {
     /// <summary>
-    /// Totals for the bank-slip cost calculation. All six counters decide equality through the
-    /// hash.
+    /// Totals for the bank-slip cost calculation. All six counters decide equality.
     /// </summary>
     public class ResultadoCalcEconomizadorDto : IEquatable<IResultadoCalcEconomizadorDto>, IResultadoCalcEconomizadorDto
     {
@@ -45,8 +44,14 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Instances with equal hash codes count as equal. Other types and null give false.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Instances whose six counters all match count as equal. Other types and null give
+            // false.
+            return TBolEmitidos == other.TBolEmitidos
+                && TBolPagos == other.TBolPagos
+                && TBolComMnt == other.TBolComMnt
+                && TValorTarifa == other.TValorTarifa
+                && TBolCancelados == other.TBolCancelados
+                && TBolComInst == other.TBolComInst;
         }
 
         Type IDataBase.GetType()

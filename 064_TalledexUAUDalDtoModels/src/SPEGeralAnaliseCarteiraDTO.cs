@@ -31,8 +31,15 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Equality compares hash codes, so equal field values give equal objects.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares the eight fields that GetHashCode combines.
+            return CGC_emp == other.CGC_emp
+                && Desc_emp == other.Desc_emp
+                && NomeFantasia_emp == other.NomeFantasia_emp
+                && IE_emp == other.IE_emp
+                && CEP_emp == other.CEP_emp
+                && Endereco_emp == other.Endereco_emp
+                && Cidade_emp == other.Cidade_emp
+                && UF_emp == other.UF_emp;
         }
 
         public override int GetHashCode()

@@ -37,9 +37,20 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Two instances are equal when their combined hash codes match. Null and other types
-            // are not.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Two instances are equal when all twelve fields that GetHashCode combines match.
+            // Null and other types are not.
+            return Empresa_epr == other.Empresa_epr
+                && CGC_emp == other.CGC_emp
+                && Desc_emp == other.Desc_emp
+                && cpf_pes == other.cpf_pes
+                && nome_pes == other.nome_pes
+                && Descr_cad == other.Descr_cad
+                && CodQualifAssinante_epr == other.CodQualifAssinante_epr
+                && RespPrincipal_epr == other.RespPrincipal_epr
+                && EncarregadoLgpd_epr == other.EncarregadoLgpd_epr
+                && RespContatoESocial_epr == other.RespContatoESocial_epr
+                && SignatarioSped_epr == other.SignatarioSped_epr
+                && RespInformacoesESocial_epr == other.RespInformacoesESocial_epr;
         }
 
         public override int GetHashCode()

@@ -48,8 +48,16 @@ namespace Talledex.UAU.Dal.Dto.Models
                 return false;
             }
 
-            // Equality is decided by comparing the two hash codes.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares the eight fields that GetHashCode combines; SALDO is a double, so it is
+            // compared with Equals, as the hash treats it.
+            return EMPRESA == other.EMPRESA
+                && EMPRESA_BANCO == other.EMPRESA_BANCO
+                && EMPRESA_BANCO_CONTA == other.EMPRESA_BANCO_CONTA
+                && BANCO == other.BANCO
+                && CONTA == other.CONTA
+                && DATA_SALDO == other.DATA_SALDO
+                && SALDO.Equals(other.SALDO)
+                && Tipo_banco == other.Tipo_banco;
         }
 
         public override int GetHashCode()

@@ -7,8 +7,7 @@ using Talledex.UAU.Helpers.Estruturas;
 namespace Talledex.UAU.Dal.Dto.Models
 {
 	/// <summary>
-	/// One portfolio-analysis row per sale item and unit. Equality is based on the hash of every
-	/// field.
+	/// One portfolio-analysis row per sale item and unit. Equality compares every field.
 	/// </summary>
 	public class UnidadesAnaliseCarteiraDTO : IUnidadesAnaliseCarteiraDTO
 	{
@@ -35,13 +34,26 @@ namespace Talledex.UAU.Dal.Dto.Models
 		public override bool Equals(object obj) => Equals(obj as IUnidadesAnaliseCarteiraDTO);
 
 		/// <summary>
-		/// Two rows count as equal when their combined hashes match. Different rows whose hashes
-		/// collide would therefore also be treated as equal.
+		/// Two rows count as equal when every field hashed in GetHashCode matches.
 		/// </summary>
 		public bool Equals(IUnidadesAnaliseCarteiraDTO other)
 		{
 			if (other == null) return false;
-			return this.GetHashCode() == other.GetHashCode();
+			return ChaveVenda == other.ChaveVenda
+				&& CodPerson_Itv == other.CodPerson_Itv
+				&& Contrato_Itv == other.Contrato_Itv
+				&& PorcentComissao_itv.Equals(other.PorcentComissao_itv)
+				&& PrecoProc_Itv.Equals(other.PrecoProc_Itv)
+				&& Produto_Itv.Equals(other.Produto_Itv)
+				&& Descricao_psc == other.Descricao_psc
+				&& Qtde_Itv.Equals(other.Qtde_Itv)
+				&& ValComissaoDir_Itv.Equals(other.ValComissaoDir_Itv)
+				&& Identificador_unid == other.Identificador_unid
+				&& DataEntregaChaves == other.DataEntregaChaves
+				&& Descr_status == other.Descr_status
+				&& UnidadeVendidaDacao_unid == other.UnidadeVendidaDacao_unid
+				&& FracaoIdeal_unid.Equals(other.FracaoIdeal_unid)
+				&& FracaoIdealDecimal_unid.Equals(other.FracaoIdealDecimal_unid);
 		}
 
 		/// <summary>

@@ -6,8 +6,7 @@ using System;
 namespace Talledex.UAU.Dal.Dto.Models.C
 {
     /// <summary>
-    /// Job position row. Equality is the hash of its three string codes, and a collision counts as
-    /// equal.
+    /// Job position row. Equality compares its three string codes.
     /// </summary>
     public class CargosHcmDTO : IEquatable<ICargosHCM>, ICargosHCM
     {
@@ -25,7 +24,9 @@ namespace Talledex.UAU.Dal.Dto.Models.C
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return estCar_hcm == other.estCar_hcm
+                && codCar_hcm == other.codCar_hcm
+                && titRed_hcm == other.titRed_hcm;
         }
         public override int GetHashCode()
             => HashCode.Start.Hash(estCar_hcm).Hash(codCar_hcm).Hash(titRed_hcm);
