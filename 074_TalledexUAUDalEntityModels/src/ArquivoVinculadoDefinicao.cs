@@ -56,8 +56,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 		/// <summary>
-		/// Two definitions are equal only when their hashes match. A null or an object of another
-		/// type gives false.
+		/// Two definitions are equal only when every field hashed in GetHashCode matches. A null or
+		/// an object of another type gives false.
 		/// </summary>
 		public bool Equals(IArquivoVinculadoDefinicao other)
 		{
@@ -66,7 +66,13 @@ namespace Talledex.UAU.Dal.Entity.Models
 				return false;
 			}
 				
-			return this.GetHashCode() == other.GetHashCode();
+			return Num_avd == other.Num_avd
+				&& ConstGeral_avd == other.ConstGeral_avd
+				&& Consulta_avd == other.Consulta_avd
+				&& RemoverEspacoPasta_avd == other.RemoverEspacoPasta_avd
+				&& RemoverEspacoArquivo_avd == other.RemoverEspacoArquivo_avd
+				&& SeparadorArquivo_adv == other.SeparadorArquivo_adv
+				&& ColunasBd_avd == other.ColunasBd_avd;
 		}
 	
 		/// <summary>

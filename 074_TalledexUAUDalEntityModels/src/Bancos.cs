@@ -77,7 +77,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 			/// <summary>
-			/// The result rests only on the hash codes, so the observation text and attachment
+			/// Compares every field hashed in GetHashCode, so the observation text and attachment
 			/// count also decide equality.
 			/// </summary>
 			public bool Equals(Talledex.UAU.Dal.Interfaces.Entity.IBancos other)
@@ -87,7 +87,12 @@ namespace Talledex.UAU.Dal.Entity.Models
 					return false;
 				}
 				
-				return this.GetHashCode() == other.GetHashCode();
+				return Numero_banco == other.Numero_banco
+					&& Nome_banco == other.Nome_banco
+					&& Obs_banco == other.Obs_banco
+					&& Digito_banco == other.Digito_banco
+					&& Anexos_banco == other.Anexos_banco
+					&& PrazoCompRec_banco == other.PrazoCompRec_banco;
 			}
 			
 			#endregion

@@ -70,7 +70,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 			/// <summary>
-			/// Equality matches hash codes over all five fields, not just the Codigo_cger key.
+			/// Equality compares all five hashed fields, not just the Codigo_cger key.
 			/// </summary>
 			public bool Equals(Talledex.UAU.Dal.Interfaces.Entity.ICAP other)
 			{
@@ -79,7 +79,11 @@ namespace Talledex.UAU.Dal.Entity.Models
 					return false;
 				}
 				
-				return this.GetHashCode() == other.GetHashCode();
+				return Codigo_cger == other.Codigo_cger
+					&& Desc_cger == other.Desc_cger
+					&& TipoCap_Cger == other.TipoCap_Cger
+					&& AtInat_cger == other.AtInat_cger
+					&& Anexos_Cger == other.Anexos_Cger;
 			}
 			
 			#endregion

@@ -28,7 +28,8 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Codigo_cger == other.Codigo_cger
+                && this.Desc_cger == other.Desc_cger;
         }
 
         /// <summary>

@@ -62,7 +62,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 			}
 
 			/// <summary>
-			/// Equal when the hashes of code, description, status and attachments match.
+			/// Equal when code, description, status and attachments all match.
 			/// </summary>
 			public bool Equals(Talledex.UAU.Dal.Interfaces.Entity.ICategoriasDeMovFin other)
 			{
@@ -71,7 +71,10 @@ namespace Talledex.UAU.Dal.Entity.Models
 					return false;
 				}
 				
-				return this.GetHashCode() == other.GetHashCode();
+				return Codigo_cmf == other.Codigo_cmf
+					&& Desc_cmf == other.Desc_cmf
+					&& AtInat_cmf == other.AtInat_cmf
+					&& Anexos_cmf == other.Anexos_cmf;
 			}
 			
 			#endregion

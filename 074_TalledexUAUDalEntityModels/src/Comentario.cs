@@ -73,7 +73,16 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.NumDoc_Com == other.NumDoc_Com
+                && this.User_Com == other.User_Com
+                && this.DataHora_Com == other.DataHora_Com
+                && this.Tipo_Com == other.Tipo_Com
+                && this.UsrLogin_Com == other.UsrLogin_Com
+                && this.CodGrupo_Com == other.CodGrupo_Com
+                && this.Empresa_Com == other.Empresa_Com
+                && this.Comentario_Com == other.Comentario_Com
+                && this.Categoria_Com == other.Categoria_Com
+                && this.Excluido_Com == other.Excluido_Com;
         }
         public override int GetHashCode() =>
             HashCode.Start

@@ -39,7 +39,11 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Empresa_ccve == other.Empresa_ccve
+                && this.Num_ccve == other.Num_ccve
+                && this.Descr_ccve == other.Descr_ccve
+                && this.Padrao_ccve == other.Padrao_ccve
+                && this.TipoPar_ccve == other.TipoPar_ccve;
         }
         /// <summary>
         /// All five fields feed the hash, including the Padrao_ccve flag and the TipoPar_ccve text.

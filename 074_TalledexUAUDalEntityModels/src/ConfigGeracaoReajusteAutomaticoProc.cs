@@ -57,7 +57,13 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Num_cgrap == other.Num_cgrap
+                && this.Descricao_cgrap == other.Descricao_cgrap
+                && this.Cap_cgrap == other.Cap_cgrap
+                && this.HistContabil_cgrap == other.HistContabil_cgrap
+                && this.DataCad_cgrap == other.DataCad_cgrap
+                && this.UsrCad_cgrap == other.UsrCad_cgrap
+                && this.PeriodoCorrecao_cgrap == other.PeriodoCorrecao_cgrap;
         }
     }
 }

@@ -9,8 +9,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// Record for one row of the ConfigGeracaoReajusteAutomaticoProcObras table. Two instances
-    /// count as equal when their hashes over all six fields match, so any field difference,
-    /// including the registration date or user, makes them unequal.
+    /// count as equal when all six fields match, so any field difference, including the
+    /// registration date or user, makes them unequal.
     /// </summary>
     [Table("ConfigGeracaoReajusteAutomaticoProcObras")]
     [DataContract]
@@ -60,8 +60,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
 
         /// <summary>
-        /// Every mapped property must be in this chain. Equals relies only on this hash, so a
-        /// property left out here is ignored when records are compared.
+        /// Every mapped property must be in this chain and in the comparison in Equals; a property
+        /// left out of Equals is ignored when records are compared.
         /// </summary>
         public override int GetHashCode()
         {
@@ -80,9 +80,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// A null argument is never equal. Any other implementation of the interface is compared
-        /// only through its own GetHashCode, so it matches only if it hashes the same fields the
-        /// same way.
+        /// A null argument is never equal. Otherwise every field hashed in GetHashCode is compared,
+        /// for this class and for any other implementation of the interface.
         /// </summary>
         public bool Equals(IConfigGeracaoReajusteAutomaticoProcObras other)
         {
@@ -90,7 +89,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return Num_cgrapo == other.Num_cgrapo
+                && NumCgrap_cgrapo == other.NumCgrap_cgrapo
+                && Empresa_cgrapo == other.Empresa_cgrapo
+                && Obra_cgrapo == other.Obra_cgrapo
+                && DataCad_cgrapo == other.DataCad_cgrapo
+                && UsrCad_cgrapo == other.UsrCad_cgrapo;
         }
         
 

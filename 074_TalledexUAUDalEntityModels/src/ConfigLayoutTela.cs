@@ -9,7 +9,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// Layout settings for one screen (CodTela_CfgLt) and model, per configuring user. Records are
-    /// compared by a hash over all four fields.
+    /// compared over all four fields.
     /// </summary>
     [Table("ConfigLayoutTela")]
     [DataContract]
@@ -46,7 +46,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
 
         /// <summary>
-        /// Equals depends on this chain alone, so a new mapped property has to be added here too.
+        /// Equals compares the same fields as this chain, so a new mapped property has to be added
+        /// to both.
         /// </summary>
         public override int GetHashCode()
         {
@@ -63,8 +64,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Returns false for null. Otherwise records match only when their hashes over Num_CfgLt,
-        /// CodTela_CfgLt, Modelo_CfgLt and UsrConfig_CfgLt are equal.
+        /// Returns false for null. Otherwise records match only when Num_CfgLt, CodTela_CfgLt,
+        /// Modelo_CfgLt and UsrConfig_CfgLt are all equal.
         /// </summary>
         public bool Equals(IConfigLayoutTela other)
         {
@@ -72,7 +73,10 @@ namespace Talledex.UAU.Dal.Entity.Models
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return Num_CfgLt == other.Num_CfgLt
+                && CodTela_CfgLt == other.CodTela_CfgLt
+                && Modelo_CfgLt == other.Modelo_CfgLt
+                && UsrConfig_CfgLt == other.UsrConfig_CfgLt;
         }
         
 

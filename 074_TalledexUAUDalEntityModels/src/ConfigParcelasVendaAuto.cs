@@ -75,8 +75,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// A null argument is never equal. Otherwise equality means the seven-field hash below
-        /// matches.
+        /// A null argument is never equal. Otherwise equality means all seven fields hashed below
+        /// match.
         /// </summary>
         public bool Equals(IConfigParcelasVendaAuto other)
         {
@@ -84,7 +84,13 @@ namespace Talledex.UAU.Dal.Entity.Models
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return Num_cpva == other.Num_cpva
+                && NumMva_cpva == other.NumMva_cpva
+                && Tipo_cpva == other.Tipo_cpva
+                && NovaDataVencimento_cpva == other.NovaDataVencimento_cpva
+                && Empresa_cpva == other.Empresa_cpva
+                && Obra_cpva == other.Obra_cpva
+                && NumObe_cpva == other.NumObe_cpva;
         }
         
         /// <summary>

@@ -9,7 +9,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// File configuration row. The Byte flags UtilizaControle_cfga and Ativo_cfga and the nullable
-    /// alteration fields all take part in equality through the hash.
+    /// alteration fields all take part in equality and in the hash.
     /// </summary>
     [Table("ConfiguracaoArquivo")]
     [DataContract]
@@ -124,7 +124,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Null is never equal. Other records are equal only when the twelve-field hash matches.
+        /// Null is never equal. Other records are equal only when all twelve hashed fields match.
         /// </summary>
         public bool Equals(IConfiguracaoArquivo other)
         {
@@ -132,7 +132,18 @@ namespace Talledex.UAU.Dal.Entity.Models
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_cfga == other.Id_cfga
+                && Descricao_cfga == other.Descricao_cfga
+                && TipoEstrutura_cfga == other.TipoEstrutura_cfga
+                && TipoArquivo_cfga == other.TipoArquivo_cfga
+                && UtilizaControle_cfga == other.UtilizaControle_cfga
+                && Banco_cfga == other.Banco_cfga
+                && Valor_cfga == other.Valor_cfga
+                && Ativo_cfga == other.Ativo_cfga
+                && DataCad_cfga == other.DataCad_cfga
+                && UsrCad_cfga == other.UsrCad_cfga
+                && DataAlt_cfga == other.DataAlt_cfga
+                && UsrAlt_cfga == other.UsrAlt_cfga;
         }
         
 

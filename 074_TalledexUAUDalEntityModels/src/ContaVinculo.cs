@@ -58,19 +58,28 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IContaVinculo);
 
         /// <summary>
-        /// Two links are equal exactly when their hash codes match, so the hash must cover every
-        /// property.
+        /// Two links are equal exactly when every property matches. The hash covers the same
+        /// properties.
         /// </summary>
         public bool Equals(IContaVinculo other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Id_cv == other.Id_cv
+                && Empresa_cv == other.Empresa_cv
+                && Banco_cv == other.Banco_cv
+                && Conta_cv == other.Conta_cv
+                && NovaConta_cv == other.NovaConta_cv
+                && Status_cv == other.Status_cv
+                && UsrCad_cv == other.UsrCad_cv
+                && DataCad_cv == other.DataCad_cv
+                && UsrExc_cv == other.UsrExc_cv
+                && DataExc_cv == other.DataExc_cv;
         }
 
         /// <summary>
-        /// Any new property must be chained here as well, or it will be ignored by equality.
+        /// Any new property must be chained here and compared in Equals as well.
         /// Mutating a property changes the hash while the object sits in a hashed collection.
         /// </summary>
         public override int GetHashCode() => HashCode.Start

@@ -9,8 +9,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// One receivable installment. A row is identified by six columns together: installment number,
-    /// type, generated installment number, company, project and sale. Equality, however, uses every
-    /// field through the hash.
+    /// type, generated installment number, company, project and sale. Equality, however, compares
+    /// every field.
     /// </summary>
     [Table("ContasReceber")]
     [DataContract]
@@ -460,8 +460,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// Covers all mapped properties, including observations and audit date. Any change to any
-        /// column therefore changes equality. A property added to the class must be added here, or
-        /// it is ignored in comparisons.
+        /// column therefore changes equality. A property added to the class must be added here and
+        /// to Equals, or it is ignored in comparisons.
         /// </summary>
         public override int GetHashCode()
         {
@@ -542,8 +542,9 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// A null argument is never equal. Otherwise the result depends only on the full-field
-        /// hash, not on the six key columns alone.
+        /// A null argument is never equal. Otherwise every field hashed above is compared, not the
+        /// six key columns alone. The double amounts are compared with Equals, as the hash treats
+        /// them.
         /// </summary>
         public bool Equals(IContasReceber other)
         {
@@ -551,7 +552,74 @@ namespace Talledex.UAU.Dal.Entity.Models
             {
                 return false;
             }
-            return this.GetHashCode() == other.GetHashCode();
+            return NumParc_Prc == other.NumParc_Prc
+                && Tipo_Prc == other.Tipo_Prc
+                && NumParcGer_Prc == other.NumParcGer_Prc
+                && Empresa_prc == other.Empresa_prc
+                && Obra_Prc == other.Obra_Prc
+                && NumVend_prc == other.NumVend_prc
+                && Data_Prc == other.Data_Prc
+                && Valor_Prc.Equals(other.Valor_Prc)
+                && Status_Prc == other.Status_Prc
+                && EmBanco_Prc == other.EmBanco_Prc
+                && Origem_Prc == other.Origem_Prc
+                && Cliente_Prc == other.Cliente_Prc
+                && DataPror_Prc == other.DataPror_Prc
+                && JurosParc_Prc.Equals(other.JurosParc_Prc)
+                && ComoParc_Prc == other.ComoParc_Prc
+                && IdxReaj_Prc == other.IdxReaj_Prc
+                && AmortParc_Prc == other.AmortParc_Prc
+                && BegEndParc_Prc == other.BegEndParc_Prc
+                && DtIdxParc_Prc == other.DtIdxParc_Prc
+                && DtJurParc_Prc == other.DtJurParc_Prc
+                && Cap_Prc == other.Cap_Prc
+                && TotParc_Prc == other.TotParc_Prc
+                && DtParc_Prc == other.DtParc_Prc
+                && ValorResiduo_Prc.Equals(other.ValorResiduo_Prc)
+                && GrupoIdx_Prc == other.GrupoIdx_Prc
+                && GrupoParc_Prc == other.GrupoParc_Prc
+                && StatusCbr_Prc == other.StatusCbr_Prc
+                && CapCorrecaoAtr_Prc == other.CapCorrecaoAtr_Prc
+                && CapJuros_Prc == other.CapJuros_Prc
+                && CapCorrecao_Prc == other.CapCorrecao_Prc
+                && CapMulta_Prc == other.CapMulta_Prc
+                && CapJurosAtr_Prc == other.CapJurosAtr_Prc
+                && CapAcrescimo_Prc == other.CapAcrescimo_Prc
+                && CapDesconto_Prc == other.CapDesconto_Prc
+                && Anexos_Prc == other.Anexos_Prc
+                && CapDescontoAntec_Prc == other.CapDescontoAntec_Prc
+                && CapTaxaBol_prc == other.CapTaxaBol_prc
+                && ValorTaxaBol_prc.Equals(other.ValorTaxaBol_prc)
+                && NumCtp_prc == other.NumCtp_prc
+                && OrigemCusta_prc == other.OrigemCusta_prc
+                && CobrarMulta_prc == other.CobrarMulta_prc
+                && CobrarJurosAtr_prc == other.CobrarJurosAtr_prc
+                && CobrarTxAdm_prc == other.CobrarTxAdm_prc
+                && CobrarImposto_prc == other.CobrarImposto_prc
+                && CobrarCorrecao_prc == other.CobrarCorrecao_prc
+                && CobrarCPMF_prc == other.CobrarCPMF_prc
+                && RepassarLocador_prc == other.RepassarLocador_prc
+                && ValDescontoCusta_prc.Equals(other.ValDescontoCusta_prc)
+                && CapDescontoCusta_prc == other.CapDescontoCusta_prc
+                && ValDescontoImposto_prc.Equals(other.ValDescontoImposto_prc)
+                && TotParcGrupo_prc == other.TotParcGrupo_prc
+                && DataCad_Prc == other.DataCad_Prc
+                && DtJurosComJuros_Prc == other.DtJurosComJuros_Prc
+                && Obs_Prc == other.Obs_Prc
+                && DataIniPeriodoAluguel_prc == other.DataIniPeriodoAluguel_prc
+                && CapRepasse_Prc == other.CapRepasse_Prc
+                && NumeroBanco_prc == other.NumeroBanco_prc
+                && ContaBanco_prc == other.ContaBanco_prc
+                && NumPcb_prc == other.NumPcb_prc
+                && DataSegJuros_prc == other.DataSegJuros_prc
+                && PorcSegJuros_prc.Equals(other.PorcSegJuros_prc)
+                && CarenciaAtraso_prc == other.CarenciaAtraso_prc
+                && CarenciaAtrasoCorrecao_prc == other.CarenciaAtrasoCorrecao_prc
+                && CobrarJurosProRata_prc == other.CobrarJurosProRata_prc
+                && TipoSeguro_prc == other.TipoSeguro_prc
+                && CobrarJurosProRataPrimeiroMes_prc == other.CobrarJurosProRataPrimeiroMes_prc
+                && CapDescontoCondicional_prc == other.CapDescontoCondicional_prc
+                && NumMdrPreferencial_prc == other.NumMdrPreferencial_prc;
         }
         
 

@@ -10,7 +10,7 @@ namespace Talledex.UAU.Dal.Entity.Models
     /// <summary>
     /// Maps to table ControleComissao. The five [Key] members together identify one commission
     /// request: Empresa, CodPes, Obra, NumVend and NumComissao. Equality does not use the key
-    /// alone; it compares a hash of every field.
+    /// alone; it compares every field.
     /// </summary>
     [DataContract]
     [Table("ControleComissao")]
@@ -250,8 +250,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string TipoPar_ctc { get; set; }
         
         /// <summary>
-        /// StatusEscritura is nullable Int32. Null and 0 are different values here and can hash
-        /// differently.
+        /// StatusEscritura is nullable Int32. Null and 0 are different values here: they hash
+        /// alike, but Equals tells them apart.
         /// </summary>
         [DataMember(Name = "StatusEscritura_ctc")]
         public Int32? StatusEscritura_ctc { get; set; }
@@ -278,21 +278,56 @@ namespace Talledex.UAU.Dal.Entity.Models
             // null by Equals(Object), is never equal.
             if (other is null)
             {
-                // Returns before the cast below, so null never reaches ((IDataBase)other).
                 return false;
             }
 
-            // Equality is hash equality over all fields. Changing any property, such as DataPgto
-            // or Obs, makes a copy unequal to the stored row. The argument must also implement
-            // IDataBase, or the cast throws InvalidCastException.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every field that GetHashCode combines. Changing any property, such as
+            // DataPgto or Obs, makes a copy unequal to the stored row.
+            return Empresa_ctrc == other.Empresa_ctrc
+                && CodPes_ctrc == other.CodPes_ctrc
+                && Obra_ctrc == other.Obra_ctrc
+                && NumVend_ctrc == other.NumVend_ctrc
+                && NumComissao_ctrc == other.NumComissao_ctrc
+                && CodCargo_ctrc == other.CodCargo_ctrc
+                && ValComissao_ctrc == other.ValComissao_ctrc
+                && DataPgto_ctrc == other.DataPgto_ctrc
+                && PorcentVenda_ctrc == other.PorcentVenda_ctrc
+                && Status_ctrc == other.Status_ctrc
+                && GerarProcesso_ctrc == other.GerarProcesso_ctrc
+                && NumProc_ctrc == other.NumProc_ctrc
+                && DataLiberacao_ctrc == other.DataLiberacao_ctrc
+                && UsrPagou_ctrc == other.UsrPagou_ctrc
+                && UsrCancelou_ctrc == other.UsrCancelou_ctrc
+                && DataCancelou_ctrc == other.DataCancelou_ctrc
+                && Obs_ctrc == other.Obs_ctrc
+                && Anexos_ctrc == other.Anexos_ctrc
+                && EmpresaProc_ctrc == other.EmpresaProc_ctrc
+                && ObraProc_ctrc == other.ObraProc_ctrc
+                && DataAcrescimo_ctrc == other.DataAcrescimo_ctrc
+                && UsrAcrescimo_ctrc == other.UsrAcrescimo_ctrc
+                && ValAcrescimo_ctrc == other.ValAcrescimo_ctrc
+                && DataDesconto_ctrc == other.DataDesconto_ctrc
+                && UsrDesconto_ctrc == other.UsrDesconto_ctrc
+                && ValDesconto_ctrc == other.ValDesconto_ctrc
+                && PgtoDireto_ctrc == other.PgtoDireto_ctrc
+                && TipoLanc_ctrc == other.TipoLanc_ctrc
+                && NumRecibo_ctrc == other.NumRecibo_ctrc
+                && UsrLiberacao_ctrc == other.UsrLiberacao_ctrc
+                && EmpresaBanco_ctrc == other.EmpresaBanco_ctrc
+                && NumeroBanco_ctrc == other.NumeroBanco_ctrc
+                && ContaBanco_ctrc == other.ContaBanco_ctrc
+                && DataPrevPgto_ctrc == other.DataPrevPgto_ctrc
+                && NumParc_ctrc == other.NumParc_ctrc
+                && NumParcGer_ctc == other.NumParcGer_ctc
+                && TipoPar_ctc == other.TipoPar_ctc
+                && StatusEscritura_ctc == other.StatusEscritura_ctc;
         }
 
         #endregion
 
         /// <summary>
-        /// Every mapped field is fed into the hash, so Equals follows it. A new property must be
-        /// added here too, or two records that differ only in that property will compare equal.
+        /// Every mapped field is fed into the hash and compared by Equals. A new property must be
+        /// added to both, or two records that differ only in that property will compare equal.
         /// </summary>
         public override Int32 GetHashCode()
             => HashCode.Start

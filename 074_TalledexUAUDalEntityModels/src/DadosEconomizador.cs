@@ -65,9 +65,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             // Null, or an object that is not an IDadosEconomizador passed through Equals(Object),
             // is never equal.
             if (other is null) return false;
-            // Compares whole-record hashes, so two rows with the same Num_de but different JSON or
-            // action time are unequal. The argument must implement IDataBase, or the cast throws.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every field, so two rows with the same Num_de but different JSON or action
+            // time are unequal.
+            return Num_de == other.Num_de
+                && UsuarioAcao_de == other.UsuarioAcao_de
+                && DataAcao_de == other.DataAcao_de
+                && JsonEnvio_de == other.JsonEnvio_de;
         }
 
     }

@@ -30,8 +30,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         /// </summary>
         public DateTime DataIniOperacao_dob { get; set; }
         /// <summary>
-        /// All eight fields are hashed, so a changed bank name or COMPE flag makes otherwise
-        /// identical rows unequal.
+        /// All eight fields are hashed and compared by Equals, so a changed bank name or COMPE flag
+        /// makes otherwise identical rows unequal.
         /// </summary>
         public override Int32 GetHashCode()
             => HashCode.Start
@@ -52,8 +52,15 @@ namespace Talledex.UAU.Dal.Entity.Models
             // Equals(Object), returns false.
             if (other is null) return false;
 
-            // Hash comparison. The argument must implement IDataBase.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares the eight fields that GetHashCode combines.
+            return Id_dob == other.Id_dob
+                && CodISPB_dob == other.CodISPB_dob
+                && NomeReduzido_dob == other.NomeReduzido_dob
+                && NumeroCodigo_dob == other.NumeroCodigo_dob
+                && ParticipaCompe_dob == other.ParticipaCompe_dob
+                && AcessoPrincipal_dob == other.AcessoPrincipal_dob
+                && NomeExtenso_dob == other.NomeExtenso_dob
+                && DataIniOperacao_dob == other.DataIniOperacao_dob;
         }
     }
 }

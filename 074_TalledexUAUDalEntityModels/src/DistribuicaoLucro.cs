@@ -70,14 +70,14 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(Id_dl);
         public override bool Equals(object obj) => Equals(obj as IDistribuicaoLucro);
         /// <summary>
-        /// Returns false for null. Otherwise equality follows the key hash.
+        /// Returns false for null. Otherwise equality compares the key Id_dl.
         /// </summary>
         public bool Equals(IDistribuicaoLucro other)
         {
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dl == other.Id_dl;
         }
     }
 }

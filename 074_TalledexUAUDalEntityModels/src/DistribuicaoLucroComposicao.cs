@@ -57,7 +57,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlc == other.Id_dlc;
         }
     }
 }

@@ -38,7 +38,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Iddlc_dlccp == other.Iddlc_dlccp
+                && Cap_dlccp == other.Cap_dlccp;
         }
     }
 }

@@ -38,7 +38,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Iddlc_dlcc == other.Iddlc_dlcc
+                && CategMovFin_dlcc == other.CategMovFin_dlcc;
         }
     }
 }

@@ -42,7 +42,9 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Iddlc_dlco == other.Iddlc_dlco
+                && Empresa_dlco == other.Empresa_dlco
+                && Obra_dlco == other.Obra_dlco;
         }
     }
 }

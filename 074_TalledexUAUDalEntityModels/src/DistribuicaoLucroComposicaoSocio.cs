@@ -49,7 +49,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlcs == other.Id_dlcs;
         }
     }
 }

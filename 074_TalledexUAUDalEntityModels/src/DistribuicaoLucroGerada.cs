@@ -63,7 +63,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlg == other.Id_dlg;
         }
     }
 }

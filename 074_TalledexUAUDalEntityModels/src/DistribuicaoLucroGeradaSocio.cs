@@ -110,7 +110,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlgs == other.Id_dlgs;
         }
     }
 }

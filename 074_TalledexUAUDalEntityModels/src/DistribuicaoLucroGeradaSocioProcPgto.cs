@@ -46,7 +46,10 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlgsp == other.Id_dlgsp
+                && Empresa_dlgsp == other.Empresa_dlgsp
+                && Obra_dlgsp == other.Obra_dlgsp
+                && NumProc_dlgsp == other.NumProc_dlgsp;
         }
     }
 }

@@ -58,7 +58,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlgst == other.Id_dlgst
+                && EmpresaTb_dlgst == other.EmpresaTb_dlgst
+                && NumDocTb_dlgst == other.NumDocTb_dlgst
+                && DataTb_dlgst == other.DataTb_dlgst
+                && BcoDebTb_dlgst == other.BcoDebTb_dlgst
+                && ContaDebTb_dlgst == other.ContaDebTb_dlgst;
         }
     }
 }

@@ -42,8 +42,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string Descricao_dlgv { get; set; }
 
         /// <summary>
-        /// Hashing Id_dlgv alone means two rows with the same key but different values are treated
-        /// as equal.
+        /// Only Id_dlgv is hashed and compared, so two rows with the same key but different values
+        /// are treated as equal.
         /// </summary>
         public override int GetHashCode() => HashCode.Start.Hash(Id_dlgv);
         public override bool Equals(object obj) => Equals(obj as IDistribuicaoLucroGeradaValor);
@@ -52,7 +52,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Id_dlgv == other.Id_dlgv;
         }
     }
 }

@@ -53,10 +53,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(this.Id_dlgvc);
         public override bool Equals(object obj) => this.Equals(obj as IDistribuicaoLucroGeradaValorControleFin);
         /// <summary>
-        /// Equality compares hash codes, not fields.
+        /// Equality compares the key Id_dlgvc, the only hashed field.
         /// </summary>
         public bool Equals(IDistribuicaoLucroGeradaValorControleFin other) =>
-            other is null ? false : this.GetHashCode() == other.GetHashCode();
+            other is null ? false : this.Id_dlgvc == other.Id_dlgvc;
 
         #endregion
     }

@@ -42,7 +42,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(this.Id_dlgvd);
         public override bool Equals(object obj) => this.Equals(obj as IDistribuicaoLucroGeradaValorDespSocio);
         public bool Equals(IDistribuicaoLucroGeradaValorDespSocio other) =>
-            other is null ? false : this.GetHashCode() == other.GetHashCode();
+            other is null ? false : this.Id_dlgvd == other.Id_dlgvd;
 
         #endregion
     }

@@ -54,10 +54,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(this.Id_dlgvd);
         public override bool Equals(object obj) => this.Equals(obj as IDistribuicaoLucroGeradaValorDistrato);
         /// <summary>
-        /// Equality is decided by hash code, so it follows whatever HashCode yields for the key.
+        /// Equality compares the key Id_dlgvd, the same field the hash uses.
         /// </summary>
         public bool Equals(IDistribuicaoLucroGeradaValorDistrato other) =>
-            other is null ? false : this.GetHashCode() == other.GetHashCode();
+            other is null ? false : this.Id_dlgvd == other.Id_dlgvd;
 
         #endregion
     }

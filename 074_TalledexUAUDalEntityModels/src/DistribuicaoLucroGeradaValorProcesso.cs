@@ -51,10 +51,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(this.Id_dlgvp);
         public override bool Equals(object obj) => this.Equals(obj as IDistribuicaoLucroGeradaValorProcesso);
         /// <summary>
-        /// Equality compares hash codes rather than fields.
+        /// Equality compares the key Id_dlgvp, the only hashed field.
         /// </summary>
         public bool Equals(IDistribuicaoLucroGeradaValorProcesso other) =>
-            other is null ? false : this.GetHashCode() == other.GetHashCode();
+            other is null ? false : this.Id_dlgvp == other.Id_dlgvp;
 
         #endregion
     }

@@ -64,10 +64,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(this.Id_dlgvr);
         public override bool Equals(object obj) => this.Equals(obj as IDistribuicaoLucroGeradaValorRecebePgtoDiv);
         /// <summary>
-        /// Equality compares hash codes rather than fields.
+        /// Equality compares the key Id_dlgvr, the only hashed field.
         /// </summary>
         public bool Equals(IDistribuicaoLucroGeradaValorRecebePgtoDiv other) =>
-            other is null ? false : this.GetHashCode() == other.GetHashCode();
+            other is null ? false : this.Id_dlgvr == other.Id_dlgvr;
 
         #endregion
     }

@@ -60,7 +60,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode() => HashCode.Start.Hash(this.Id_dlgvt);
         public override bool Equals(object obj) => this.Equals(obj as IDistribuicaoLucroGeradaValorTransfBco);
         public bool Equals(IDistribuicaoLucroGeradaValorTransfBco other) =>
-            other is null ? false : this.GetHashCode() == other.GetHashCode();
+            other is null ? false : this.Id_dlgvt == other.Id_dlgvt;
 
         #endregion
     }

@@ -24,8 +24,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public String CertificadoBase64_ec { get; set; }
 
         /// <summary>
-        /// The hash includes the full Base64 text, so even a one-character difference makes the
-        /// records unequal.
+        /// The hash and Equals both include the full Base64 text, so even a one-character
+        /// difference makes the records unequal.
         /// </summary>
         public override Int32 GetHashCode()
             => HashCode.Start
@@ -40,8 +40,10 @@ namespace Talledex.UAU.Dal.Entity.Models
             // Null is never equal.
             if (other is null) return false;
 
-            // Hash comparison. The argument must implement IDataBase, or the cast throws.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares the three fields that GetHashCode combines.
+            return CertificadoBase64_ec == other.CertificadoBase64_ec
+                && Empresa_ec == other.Empresa_ec
+                && Num_ec == other.Num_ec;
         }
     }
 }

@@ -39,8 +39,10 @@ namespace Talledex.UAU.Dal.Entity.Models
             // Null is never equal.
             if (other is null) return false;
 
-            // Hash comparison. The argument must implement IDataBase.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares the three fields that GetHashCode combines.
+            return Codigo_emp == other.Codigo_emp
+                && Desc_emp == other.Desc_emp
+                && CGC_emp == other.CGC_emp;
         }
     }
 }

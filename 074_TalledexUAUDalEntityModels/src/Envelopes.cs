@@ -68,10 +68,21 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public override bool Equals(object obj) => this.Equals(obj as IEnvelopes);
         /// <summary>
-        /// Equal hashes count as equal records, so two envelopes differing only in one field can
-        /// still compare equal when their hashes collide.
+        /// Two envelopes are equal when every field that GetHashCode combines matches, so
+        /// envelopes differing in any one of them compare unequal.
         /// </summary>
-        public bool Equals(IEnvelopes other) => other is null ? false : other.GetHashCode() == this.GetHashCode();
+        public bool Equals(IEnvelopes other) => other is null ? false :
+            Num_env == other.Num_env
+            && NumInt_env == other.NumInt_env
+            && NumExterno_env == other.NumExterno_env
+            && ParametrosExterno_env == other.ParametrosExterno_env
+            && Descricao_env == other.Descricao_env
+            && UsrCad_env == other.UsrCad_env
+            && DataCad_env == other.DataCad_env
+            && UsrAlt_env == other.UsrAlt_env
+            && DataAlt_env == other.DataAlt_env
+            && Status_env == other.Status_env
+            && TipoProcessoVinc_env == other.TipoProcessoVinc_env;
 
         /// <summary>
         /// JSON-like text only: no escaping of quotes in strings, so a value holding a quote makes

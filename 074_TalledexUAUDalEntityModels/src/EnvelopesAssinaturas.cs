@@ -53,10 +53,16 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public override bool Equals(object obj) => this.Equals(obj as IEnvelopesAssinaturas);
         /// <summary>
-        /// Equal hashes count as equal records, so a hash collision makes two different signers
-        /// compare equal.
+        /// Two signers are equal when every field that GetHashCode combines matches;
+        /// AcaoSignatario_enva is left out, as it is from the hash.
         /// </summary>
-        public bool Equals(IEnvelopesAssinaturas other) => other is null ? false : other.GetHashCode() == this.GetHashCode();
+        public bool Equals(IEnvelopesAssinaturas other) => other is null ? false :
+            Num_enva == other.Num_enva
+            && NumEnvd_enva == other.NumEnvd_enva
+            && Email_enva == other.Email_enva
+            && Nome_enva == other.Nome_enva
+            && Status_enva == other.Status_enva
+            && Ordem_enva == other.Ordem_enva;
 
         /// <summary>
         /// Strings are not escaped, so a name or email holding a quote alters the text's

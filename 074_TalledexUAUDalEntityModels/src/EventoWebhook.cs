@@ -8,7 +8,7 @@ using System.Runtime.Serialization;
 namespace Talledex.UAU.Dal.Entity.Models
 {
   /// <summary>
-  /// Webhook event catalogue row keyed by Codigo_ewk. Equality is by hash over all three fields.
+  /// Webhook event catalogue row keyed by Codigo_ewk. Equality compares all three fields.
   /// </summary>
   [TableAttribute("EventoWebhook")]
   [DataContract]
@@ -36,9 +36,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // Equal hashes mean equal objects, so a hash collision makes two different events equal. The
-      // cast throws for implementations lacking IDataBase.
-      return GetHashCode() == ((IDataBase)other).GetHashCode();
+      // Compares the three fields that GetHashCode combines.
+      return Codigo_ewk == other.Codigo_ewk
+        && Evento_ewk == other.Evento_ewk
+        && Descricao_ewk == other.Descricao_ewk;
     }
 
     public override int GetHashCode()

@@ -8,8 +8,8 @@ using System.Runtime.Serialization;
 namespace Talledex.UAU.Dal.Entity.Models
 {
   /// <summary>
-  /// Event row with no key attribute. Equality is a comparison of field hashes, so two distinct
-  /// events that collide on the hash compare equal.
+  /// Event row with no key attribute. Equality compares all eight fields, so two events that
+  /// differ in any of them compare unequal.
   /// </summary>
   [TableAttribute("Eventos")]
   [DataContract]
@@ -52,15 +52,21 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // The cast requires the other instance to implement IDataBase. Otherwise it throws
-      // InvalidCastException instead of returning false.
-      return GetHashCode() == ((IDataBase)other).GetHashCode();
+      // Compares the eight fields that GetHashCode combines.
+      return Chave_ev == other.Chave_ev
+        && Objeto_ev == other.Objeto_ev
+        && Data_ev == other.Data_ev
+        && Hora_ev == other.Hora_ev
+        && Evento_ev == other.Evento_ev
+        && Usuario_ev == other.Usuario_ev
+        && Origem_ev == other.Origem_ev
+        && Descricao_ev == other.Descricao_ev;
     }
 
     public override int GetHashCode()
     {
-      // All eight fields feed the hash, so changing any of them changes equality and any
-      // dictionary or set placement.
+      // All eight fields feed the hash and are compared by Equals, so changing any of them
+      // changes equality and any dictionary or set placement.
       HashCode hashCode = HashCode.Start;
 
       hashCode = hashCode.Hash(Chave_ev);

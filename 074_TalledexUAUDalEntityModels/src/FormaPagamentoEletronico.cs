@@ -39,8 +39,8 @@ namespace Talledex.UAU.Dal.Entity.Models
       hashCode = hashCode.Hash(CodForma_fpe);
       hashCode = hashCode.Hash(DescricaoForma_fpe);
       hashCode = hashCode.Hash(AtInat_fpe);
-      // The hash covers the key and every other field, so two rows with the same key but different
-      // descriptions compare unequal.
+      // The hash, like Equals, covers the key and every other field, so two rows with the same key
+      // but different descriptions compare unequal.
       return hashCode;
     }
 
@@ -56,8 +56,12 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // The cast throws InvalidCastException if the other object does not implement IDataBase.
-      return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+      // Compares the five fields that GetHashCode combines.
+      return Num_fpe == other.Num_fpe
+        && NumBanco_fpe == other.NumBanco_fpe
+        && CodForma_fpe == other.CodForma_fpe
+        && DescricaoForma_fpe == other.DescricaoForma_fpe
+        && AtInat_fpe == other.AtInat_fpe;
     }
   }
 }

@@ -8,8 +8,8 @@ using System.Runtime.Serialization;
 namespace Talledex.UAU.Dal.Entity.Models
 {
   /// <summary>
-  /// History row with no key attribute. Identity for comparison comes only from the hash of all
-  /// eight fields.
+  /// History row with no key attribute. Identity for comparison comes from all eight fields,
+  /// compared one by one.
   /// </summary>
   [TableAttribute("HistoricoDVQ")]
   [DataContract]
@@ -69,9 +69,15 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // Equality is hash equality, so collisions yield false positives. The cast throws for
-      // implementations that are not IDataBase.
-      return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+      // Compares the eight fields that GetHashCode combines.
+      return ValorConf_hdvq == other.ValorConf_hdvq
+        && AcaoConf_hdvq == other.AcaoConf_hdvq
+        && DataAlter_hdvq == other.DataAlter_hdvq
+        && UserAlter_hdvq == other.UserAlter_hdvq
+        && Empresa_hdvq == other.Empresa_hdvq
+        && Obra_hdvq == other.Obra_hdvq
+        && Processo_hdvq == other.Processo_hdvq
+        && Parcela_hdvq == other.Parcela_hdvq;
     }
   }
 }

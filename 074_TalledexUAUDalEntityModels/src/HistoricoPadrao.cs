@@ -39,8 +39,7 @@ namespace Talledex.UAU.Dal.Entity.Models
       var hashCode = HashCode.Start;
       hashCode = hashCode.Hash(Codigo_cger);
       hashCode = hashCode.Hash(Desc_cger);
-      // Anexos_Cger is nullable, so null and each byte value must hash distinctly for equality to
-      // hold.
+      // Anexos_Cger is nullable. Null hashes like a zero byte, but Equals tells the two apart.
       hashCode = hashCode.Hash(Anexos_Cger);
       hashCode = hashCode.Hash(UsrCad_cger);
       hashCode = hashCode.Hash(DataCad_cger);
@@ -60,8 +59,13 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // Equality relies on the hash alone. The cast throws if the other object lacks IDataBase.
-      return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+      // Compares the six fields that GetHashCode combines.
+      return Codigo_cger == other.Codigo_cger
+        && Desc_cger == other.Desc_cger
+        && Anexos_Cger == other.Anexos_Cger
+        && UsrCad_cger == other.UsrCad_cger
+        && DataCad_cger == other.DataCad_cger
+        && Tipo_cger == other.Tipo_cger;
     }
   }
 }

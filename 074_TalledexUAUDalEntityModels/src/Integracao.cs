@@ -73,9 +73,15 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Equality comes from matching hash codes, so two records whose hashes collide are
-            // treated as the same.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares the eight fields that GetHashCode combines.
+            return Num_int == other.Num_int
+                && Nome_int == other.Nome_int
+                && Descr_int == other.Descr_int
+                && UsrCad_int == other.UsrCad_int
+                && DataCad_int == other.DataCad_int
+                && UsrAlt_int == other.UsrAlt_int
+                && DataAlt_int == other.DataAlt_int
+                && Ativo_int == other.Ativo_int;
         }
         
         /// <summary>

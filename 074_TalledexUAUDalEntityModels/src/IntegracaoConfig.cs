@@ -37,8 +37,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #region Overrides
         /// <summary>
-        /// Every property feeds the hash, so any field change gives a different value, and Equals
-        /// depends on it.
+        /// Every property feeds the hash, so any field change gives a different value. Equals
+        /// compares the same fields.
         /// </summary>
         public override int GetHashCode()
         {
@@ -55,7 +55,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IIntegracaoConfig);
 
         /// <summary>
-        /// Two instances count as equal when their field hashes match. Null is never equal. Any
+        /// Two instances count as equal when every hashed field matches. Null is never equal. Any
         /// IIntegracaoConfig implementation can be compared, not only this class.
         /// </summary>
         public bool Equals(IIntegracaoConfig other)
@@ -63,7 +63,11 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Num_intc == other.Num_intc
+                    && NumInt_intc == other.NumInt_intc
+                    && Configuracao_intc == other.Configuracao_intc
+                    && Valor_intc == other.Valor_intc
+                    && Ativo_intc == other.Ativo_intc;
         }
 
         /// <summary>

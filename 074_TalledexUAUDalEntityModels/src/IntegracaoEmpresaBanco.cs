@@ -34,8 +34,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public DateTime DataCad_ieb { get; set; }
 
         /// <summary>
-        /// Not a DataMember, so it is not serialized, but it is hashed. A copy taken after
-        /// serialization may therefore compare unequal.
+        /// Not a DataMember, so it is not serialized, but it is hashed and compared by Equals. A
+        /// copy taken after serialization may therefore compare unequal.
         /// </summary>
         public DateTime DataAtualizacao_ieb { get; set; }
         
@@ -49,9 +49,13 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Relies only on hash equality, so unequal records with colliding hashes compare
-            // equal.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every field that GetHashCode folds in.
+            return this.Num_ieb == other.Num_ieb
+                && this.Empresa_ieb == other.Empresa_ieb
+                && this.Banco_ieb == other.Banco_ieb
+                && this.UsrCad_ieb == other.UsrCad_ieb
+                && this.DataCad_ieb == other.DataCad_ieb
+                && this.DataAtualizacao_ieb == other.DataAtualizacao_ieb;
         }
 
         public override int GetHashCode()

@@ -40,9 +40,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Two settings are equal only if their hash codes match, so the key takes part along
-            // with the name and value.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Two settings are equal only if every hashed field matches, so the key takes part
+            // along with the name and value.
+            return this.Num_iebc == other.Num_iebc
+                && this.NumIeb_iebc == other.NumIeb_iebc
+                && this.Configuracao_iebc == other.Configuracao_iebc
+                && this.Valor_iebc == other.Valor_iebc;
         }
 
         public override int GetHashCode()

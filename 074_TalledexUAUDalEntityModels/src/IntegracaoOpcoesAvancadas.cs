@@ -24,14 +24,18 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IIntegracaoOpcoesAvancadas);
 
         /// <summary>
-        /// Equality is decided by comparing field hashes. A null argument always gives false.
+        /// Equality is decided by comparing every hashed field. A null argument always gives false.
         /// </summary>
         public bool Equals(IIntegracaoOpcoesAvancadas other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Num_ioa == other.Num_ioa
+                    && NomeConfig_ioa == other.NomeConfig_ioa
+                    && ValorConfig_ioa == other.ValorConfig_ioa
+                    && Servico_ioa == other.Servico_ioa
+                    && Processo_ioa == other.Processo_ioa;
         }
 
         /// <summary>

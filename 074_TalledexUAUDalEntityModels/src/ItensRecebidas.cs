@@ -58,14 +58,26 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #region Equals e HashCode
         /// <summary>
-        /// Equal when the hash over all thirteen fields matches. Null is never equal.
+        /// Equal when all thirteen hashed fields match. Null is never equal.
         /// </summary>
         public bool Equals(IItensRecebidas other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Empresa_itr == other.Empresa_itr
+                    && NumVend_Itr == other.NumVend_Itr
+                    && Obra_Itr == other.Obra_Itr
+                    && Produto_Itr == other.Produto_Itr
+                    && CodPerson_Itr == other.CodPerson_Itr
+                    && PrecoProc_Itr == other.PrecoProc_Itr
+                    && Qtde_Itr == other.Qtde_Itr
+                    && Contrato_Itr == other.Contrato_Itr
+                    && Item_Itr == other.Item_Itr
+                    && ValComissaoDir_itr == other.ValComissaoDir_itr
+                    && PorcentComissao_itr == other.PorcentComissao_itr
+                    && PorcentItem_itr == other.PorcentItem_itr
+                    && UnicoItemDimob_itr == other.UnicoItemDimob_itr;
         }
 
         public override bool Equals(object obj) => Equals(obj as IItensRecebidas);

@@ -67,15 +67,26 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #region Equals e HashCode
         /// <summary>
-        /// Equal when the hash over all fields, key and non-key alike, matches. Null is never
-        /// equal.
+        /// Equal when all hashed fields, key and non-key alike, match. Null is never equal.
         /// </summary>
         public bool Equals(IItensVenda other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Empresa_itv == other.Empresa_itv
+                    && NumVend_Itv == other.NumVend_Itv
+                    && Obra_Itv == other.Obra_Itv
+                    && Produto_Itv == other.Produto_Itv
+                    && CodPerson_Itv == other.CodPerson_Itv
+                    && PrecoProc_Itv == other.PrecoProc_Itv
+                    && Qtde_Itv == other.Qtde_Itv
+                    && Contrato_Itv == other.Contrato_Itv
+                    && Item_Itv == other.Item_Itv
+                    && ValComissaoDir_Itv == other.ValComissaoDir_Itv
+                    && PorcentComissao_itv == other.PorcentComissao_itv
+                    && PorcentItem_itv == other.PorcentItem_itv
+                    && UnicoItemDimob_itv == other.UnicoItemDimob_itv;
         }
 
         public override bool Equals(object obj) => Equals(obj as IItensVenda);

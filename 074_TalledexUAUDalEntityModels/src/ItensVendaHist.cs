@@ -72,14 +72,27 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #region Equals e HashCode
         /// <summary>
-        /// Equal when the hash over all fourteen fields matches. Null is never equal.
+        /// Equal when all fourteen hashed fields match. Null is never equal.
         /// </summary>
         public bool Equals(IItensVendaHist other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Empresa_Itvh == other.Empresa_Itvh
+                    && Obra_Itvh == other.Obra_Itvh
+                    && NumVend_Itvh == other.NumVend_Itvh
+                    && NumVhist_Itvh == other.NumVhist_Itvh
+                    && NumProdPsc_itvh == other.NumProdPsc_itvh
+                    && CodPerson_Itvh == other.CodPerson_Itvh
+                    && ValProd_Itvh == other.ValProd_Itvh
+                    && QtdeProd_Itvh == other.QtdeProd_Itvh
+                    && Contrato_Itvh == other.Contrato_Itvh
+                    && Item_Itvh == other.Item_Itvh
+                    && ValComissaoDir_Itvh == other.ValComissaoDir_Itvh
+                    && PorcentComissao_itvh == other.PorcentComissao_itvh
+                    && PorcentItem_itvh == other.PorcentItem_itvh
+                    && UnicoItemDimob_itvh == other.UnicoItemDimob_itvh;
         }
 
         public override bool Equals(object obj) => Equals(obj as IItensVendaHist);

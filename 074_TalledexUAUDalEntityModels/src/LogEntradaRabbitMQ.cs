@@ -39,14 +39,19 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #region Equals
         /// <summary>
-        /// Typed comparison: equal when the field hashes match. Null is never equal.
+        /// Typed comparison: equal when every hashed field matches. Null is never equal.
         /// </summary>
         public bool Equals(ILogEntradaRabbitMQ other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Num_logentmq == other.Num_logentmq
+                    && NumRabbitMQ_logentmq == other.NumRabbitMQ_logentmq
+                    && Data_logentmq == other.Data_logentmq
+                    && Fila_logentmq == other.Fila_logentmq
+                    && Status_logentmq == other.Status_logentmq
+                    && Mensagem_logentmq == other.Mensagem_logentmq;
         }
 
         public override bool Equals(object obj) => base.Equals(obj as ILogEntradaRabbitMQ);

@@ -45,14 +45,20 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #region Equals
         /// <summary>
-        /// Typed comparison: equal when the field hashes match. Null is never equal.
+        /// Typed comparison: equal when every hashed field matches. Null is never equal.
         /// </summary>
         public bool Equals(ILogSaidaRabbitMQ other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return Num_logsaimq == other.Num_logsaimq
+                    && NumRabbitMQ_logsaimq == other.NumRabbitMQ_logsaimq
+                    && NumSvcProcess_logsaimq == other.NumSvcProcess_logsaimq
+                    && Data_logsaimq == other.Data_logsaimq
+                    && Fila_logsaimq == other.Fila_logsaimq
+                    && Status_logsaimq == other.Status_logsaimq
+                    && Mensagem_logsaimq == other.Mensagem_logsaimq;
         }
 
         public override bool Equals(object obj) => base.Equals(obj as ILogSaidaRabbitMQ);

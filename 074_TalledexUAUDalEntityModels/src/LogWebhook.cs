@@ -47,9 +47,15 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // Hash equality stands in for field equality. The cast throws for an ILogWebhook that is not
-      // IDataBase.
-      return this.GetHashCode() == ((IDataBase) other).GetHashCode();
+      // Compares every field that GetHashCode folds in.
+      return Codigo_logwk == other.Codigo_logwk
+        && Data_logwk == other.Data_logwk
+        && UrlRequest_logwk == other.UrlRequest_logwk
+        && StatusRequest_logwk == other.StatusRequest_logwk
+        && PayloadBody_logwk == other.PayloadBody_logwk
+        && PayloadResponse_logwk == other.PayloadResponse_logwk
+        && CodEvRequest_logwk == other.CodEvRequest_logwk
+        && CodWebhook_logwk == other.CodWebhook_logwk;
     }
 
     public override bool Equals(object obj)

@@ -78,22 +78,42 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality relies only on GetHashCode. Any field added to this class must also be added to
-        /// the hash, or two records that differ in it will compare equal.
+        /// Equality compares every field hashed in GetHashCode. Any field added to this class must
+        /// be added to both, or two records that differ in it will compare equal.
         /// </summary>
         public bool Equals(IMapaConfigEmpreendimento other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Ambiente_mce == other.Ambiente_mce
+                && Averbacao_mce == other.Averbacao_mce
+                && AverbacaoRegistro_mce == other.AverbacaoRegistro_mce
+                && CnsCartorio_mce == other.CnsCartorio_mce
+                && CodUso_mce == other.CodUso_mce
+                && DataConstPatAfetacao_mce == other.DataConstPatAfetacao_mce
+                && DataRegistro_mce == other.DataRegistro_mce
+                && DescEmpreendimento_mce == other.DescEmpreendimento_mce
+                && DomicilioDifJustificativa_mce == other.DomicilioDifJustificativa_mce
+                && EmpresaPcb_mce == other.EmpresaPcb_mce
+                && NumMatriculaImob_mce == other.NumMatriculaImob_mce
+                && NumMapa_mce == other.NumMapa_mce
+                && NumPcb_mce == other.NumPcb_mce
+                && Num_mce == other.Num_mce
+                && Password_mce == other.Password_mce
+                && PatrimonioAfetacao_mce == other.PatrimonioAfetacao_mce
+                && RegistroIncorporacao_mce == other.RegistroIncorporacao_mce
+                && TipoImplantacao_mce == other.TipoImplantacao_mce
+                && UrlLocalizacao_mce == other.UrlLocalizacao_mce
+                && UrlSiteEmpreendimento_mce == other.UrlSiteEmpreendimento_mce
+                && Username_mce == other.Username_mce;
         }
 
         public override int GetHashCode()
         {
             // The fields are listed in alphabetical order, not declaration order. Any other
             // implementation of the interface must follow this exact order for equal records to
-            // match.
+            // hash alike.
             return HashCode.Start
                 .Hash(Ambiente_mce)
                 .Hash(Averbacao_mce)

@@ -40,15 +40,20 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equal hash codes are treated as equal records. The other implementation must hash the
-        /// same seven fields in the same order.
+        /// Two records are equal when the seven fields hashed in GetHashCode all match.
         /// </summary>
         public bool Equals(IMapaConfigEmpreendimentoEndereco other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Complemento_mcee == other.Complemento_mcee
+                && NumBairro_mcee == other.NumBairro_mcee
+                && NumCidade_mcee == other.NumCidade_mcee
+                && NumConfigEmp_mcee == other.NumConfigEmp_mcee
+                && NumeroEnd_mcee == other.NumeroEnd_mcee
+                && NumLogradouro_mcee == other.NumLogradouro_mcee
+                && Num_mcee == other.Num_mcee;
         }
 
         /// <summary>

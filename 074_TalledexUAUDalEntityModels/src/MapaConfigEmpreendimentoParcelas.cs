@@ -22,15 +22,16 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IMapaConfigEmpreendimentoParcelas);
 
         /// <summary>
-        /// Equal when the hash of the configuration number and installment type matches. Null is
-        /// never equal.
+        /// Equal when the configuration number and installment type both match. Null is never
+        /// equal.
         /// </summary>
         public bool Equals(IMapaConfigEmpreendimentoParcelas other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return NumConfigEmpreendimento_mcep == other.NumConfigEmpreendimento_mcep
+                    && TipoPar_mcep == other.TipoPar_mcep;
         }
 
         /// <summary>

@@ -61,15 +61,27 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality is decided only by comparing hash codes. The other object must therefore hash
-        /// the same fields in the same order, or equal rows will not match.
+        /// Equality compares every field hashed in GetHashCode.
         /// </summary>
         public bool Equals(IMapaConfigEmpreendimentoQuadraTorre other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return CodUso_mceqt == other.CodUso_mceqt
+                && DataBaseEvolucaoObra_mceqt == other.DataBaseEvolucaoObra_mceqt
+                && DtHabitesePrevistaPrazo_mceqt == other.DtHabitesePrevistaPrazo_mceqt
+                && DtHabitesePrevista_mceqt == other.DtHabitesePrevista_mceqt
+                && DtHabiteseReal_mceqt == other.DtHabiteseReal_mceqt
+                && DtLancamento_mceqt == other.DtLancamento_mceqt
+                && Identificador_mceqt == other.Identificador_mceqt
+                && Num_mceqt == other.Num_mceqt
+                && NumConfigEmpreendimento_mceqt == other.NumConfigEmpreendimento_mceqt
+                && PercentEvolucaoObra_mceqt == other.PercentEvolucaoObra_mceqt
+                && TotalUnidades_mceqt == other.TotalUnidades_mceqt
+                && TotalPavimentos_mceqt == other.TotalPavimentos_mceqt
+                && DetalharEvolucaoObra_mceqt == other.DetalharEvolucaoObra_mceqt
+                && ConsiderarRegistroRecebiveis_mceqt == other.ConsiderarRegistroRecebiveis_mceqt;
         }
 
         /// <summary>

@@ -28,14 +28,15 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IMapaConfigEmpreendimentoTipoParcela);
 
         /// <summary>
-        /// Equal when the hash of both key parts matches. Null is never equal.
+        /// Equal when both key parts match. Null is never equal.
         /// </summary>
         public bool Equals(IMapaConfigEmpreendimentoTipoParcela other)
         {
             if (other is null)
                 return false;
             else
-                return GetHashCode().Equals(other.GetHashCode());
+                return NumConfigEmpreendimento_mcep == other.NumConfigEmpreendimento_mcep
+                    && TipoPar_mcep == other.TipoPar_mcep;
         }
 
         /// <summary>

@@ -48,8 +48,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// The percentages and limits below are single-precision floats. Values read back from the
-        /// database can carry rounding, and since equality hashes the exact float bits, 0.1 stored
-        /// and 0.1 computed may not match.
+        /// database can carry rounding, and since equality compares the exact float values, 0.1
+        /// stored and 0.1 computed may not match.
         /// </summary>
         public float PorcProvManutencao_mpprj { get; set; }
 
@@ -149,15 +149,58 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality compares hash codes only, so the other instance must hash the same 44 fields in
-        /// the same order.
+        /// Equality compares the same 44 fields that GetHashCode hashes; the floats are compared
+        /// with Equals, in line with how they are hashed.
         /// </summary>
         public bool Equals(IMapaProjeto other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Num_mpprj == other.Num_mpprj
+                && Empresa_mpprj == other.Empresa_mpprj
+                && Descr_mpprj == other.Descr_mpprj
+                && DataCad_mpprj == other.DataCad_mpprj
+                && UsrCad_mpprj == other.UsrCad_mpprj
+                && Anexos_mpprj == other.Anexos_mpprj
+                && CorrigirCustoOrcado_mpprj == other.CorrigirCustoOrcado_mpprj
+                && CodIdx_mpprj == other.CodIdx_mpprj
+                && RetroagirIdx_mpprj == other.RetroagirIdx_mpprj
+                && PorcProvManutencao_mpprj.Equals(other.PorcProvManutencao_mpprj)
+                && PorcBaseIRPJ_mpprj.Equals(other.PorcBaseIRPJ_mpprj)
+                && PorcBaseCSLL_mpprj.Equals(other.PorcBaseCSLL_mpprj)
+                && PorcAliqIRPJ_mpprj.Equals(other.PorcAliqIRPJ_mpprj)
+                && PorcAliqCSLL_mpprj.Equals(other.PorcAliqCSLL_mpprj)
+                && PorcAliqPIS_mpprj.Equals(other.PorcAliqPIS_mpprj)
+                && PorcAliqCOFINS_mpprj.Equals(other.PorcAliqCOFINS_mpprj)
+                && ValLimiteAdicIRPJ_mpprj.Equals(other.ValLimiteAdicIRPJ_mpprj)
+                && PorcAliqAdicIRPJ_mpprj.Equals(other.PorcAliqAdicIRPJ_mpprj)
+                && PorcRETAliqIRPJ_mpprj.Equals(other.PorcRETAliqIRPJ_mpprj)
+                && PorcRETAliqCSLL_mpprj.Equals(other.PorcRETAliqCSLL_mpprj)
+                && PorcRETAliqPIS_mpprj.Equals(other.PorcRETAliqPIS_mpprj)
+                && PorcRETAliqCOFINS_mpprj.Equals(other.PorcRETAliqCOFINS_mpprj)
+                && ValLimiteMajoracao_mpprj.Equals(other.ValLimiteMajoracao_mpprj)
+                && PorcMajoracao_mpprj.Equals(other.PorcMajoracao_mpprj)
+                && CalculoAVPpeloPOC_mpprj == other.CalculoAVPpeloPOC_mpprj
+                && ObraFiscal_mppr == other.ObraFiscal_mppr
+                && UsarControleFinanceiro_mpprj == other.UsarControleFinanceiro_mpprj
+                && TerrenoNaDataDeLancamento_mpprj == other.TerrenoNaDataDeLancamento_mpprj
+                && TipoProvisaoMntCustoIncorrido_mpprj == other.TipoProvisaoMntCustoIncorrido_mpprj
+                && ProcessoNaoProvisionadoPelaDataPgto_mpprj == other.ProcessoNaoProvisionadoPelaDataPgto_mpprj
+                && DataDeposito_mpprj == other.DataDeposito_mpprj
+                && TerrenoNoCalculoManutencao_mpprj == other.TerrenoNoCalculoManutencao_mpprj
+                && ConsiderarCapDescAcres_mpprj == other.ConsiderarCapDescAcres_mpprj
+                && ConsiderarPermutaBaseImposto_mpprj == other.ConsiderarPermutaBaseImposto_mpprj
+                && UtilizarConfigRETVenda_mpprj == other.UtilizarConfigRETVenda_mpprj
+                && NumRet_mpprj == other.NumRet_mpprj
+                && NaoConsiderarUnidadeFracaoIdealZerada_mpprj == other.NaoConsiderarUnidadeFracaoIdealZerada_mpprj
+                && AvpAteHabite_mpprj == other.AvpAteHabite_mpprj
+                && AvpTipoDesc_mpprj == other.AvpTipoDesc_mpprj
+                && ValAvpTaxaDesc_mpprj.Equals(other.ValAvpTaxaDesc_mpprj)
+                && ConsiderarConfigReceitaApuracao_mpprj == other.ConsiderarConfigReceitaApuracao_mpprj
+                && TipoReconhecimentoReceita_mpprj == other.TipoReconhecimentoReceita_mpprj
+                && TipoRegraCurtoLongoPrazo_mpprj == other.TipoRegraCurtoLongoPrazo_mpprj
+                && UsaObraFiscalProcessoPgto_mpprj == other.UsaObraFiscalProcessoPgto_mpprj;
         }
 
         public override int GetHashCode()

@@ -68,15 +68,21 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
         
         /// <summary>
-        /// Equality is decided only by comparing hash codes. It therefore reflects exactly the
-        /// columns hashed in GetHashCode, and any other class implementing the interface is
-        /// compared through its own GetHashCode.
+        /// Equality compares exactly the columns hashed in GetHashCode. The XML byte array is
+        /// compared with object.Equals, as it is hashed, so it matches only the same array
+        /// instance, not an array with the same contents.
         /// </summary>
         public Boolean Equals(INotasFiscaisEntArquivosXML other)
         {
             if (other is null)
                 return false;
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Identificador_nfe == other.Identificador_nfe
+                && this.TipoArquivo_nfe == other.TipoArquivo_nfe
+                && this.Chave_nfe == other.Chave_nfe
+                && object.Equals(this.ArquivoXML_nfe, other.ArquivoXML_nfe)
+                && this.DataCad_nfe == other.DataCad_nfe
+                && this.Status_nfe == other.Status_nfe
+                && this.CNPJDestinatario_nfe == other.CNPJDestinatario_nfe;
         }
         
         /// <summary>

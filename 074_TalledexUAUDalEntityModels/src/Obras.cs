@@ -391,14 +391,120 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality is only a comparison of hash codes, so it reflects exactly the columns listed
-        /// in GetHashCode.
+        /// Equality compares exactly the columns listed in GetHashCode.
         /// </summary>
         public Boolean Equals(IObras other)
         {
             if (other is null)
                 return false;
-            return this.GetHashCode() == other.GetHashCode();
+            return this.cod_obr == other.cod_obr
+                && this.Fisc_obr == other.Fisc_obr
+                && this.descr_obr == other.descr_obr
+                && this.ender_obr == other.ender_obr
+                && this.setor_obr == other.setor_obr
+                && this.cid_obr == other.cid_obr
+                && this.uf_obr == other.uf_obr
+                && this.cep_obr == other.cep_obr
+                && this.dtini_obr == other.dtini_obr
+                && this.dtfim_obr == other.dtfim_obr
+                && this.status_obr == other.status_obr
+                && this.fone_obr == other.fone_obr
+                && this.fax_obr == other.fax_obr
+                && this.CodGrupo_obr == other.CodGrupo_obr
+                && this.TipoObra_obr == other.TipoObra_obr
+                && this.FiscRec_obr == other.FiscRec_obr
+                && this.enderEntr_obr == other.enderEntr_obr
+                && this.setorEntr_obr == other.setorEntr_obr
+                && this.cidEntr_obr == other.cidEntr_obr
+                && this.ufEntr_obr == other.ufEntr_obr
+                && this.cepEntr_obr == other.cepEntr_obr
+                && this.TipoOC_obr == other.TipoOC_obr
+                && this.EmpPaga_obr == other.EmpPaga_obr
+                && this.EmpFatura_obr == other.EmpFatura_obr
+                && this.CodObrNet_obr == other.CodObrNet_obr
+                && this.CodCentroCustoNet_obr == other.CodCentroCustoNet_obr
+                && this.CodEnderEntregaNet_obr == other.CodEnderEntregaNet_obr
+                && this.CodRegiaoNet_obr == other.CodRegiaoNet_obr
+                && this.DataCad_obr == other.DataCad_obr
+                && this.UsrCad_obr == other.UsrCad_obr
+                && this.DataAlt_obr == other.DataAlt_obr
+                && this.UsrAlt_obr == other.UsrAlt_obr
+                && this.Anexos_obr == other.Anexos_obr
+                && this.CarenciaAtraso_obr == other.CarenciaAtraso_obr
+                && this.Multa_obr == other.Multa_obr
+                && this.Juros_obr == other.Juros_obr
+                && this.JurosContrato_obr == other.JurosContrato_obr
+                && this.CorrecaoAtr_obr == other.CorrecaoAtr_obr
+                && this.TipoUtilFis_Obr == other.TipoUtilFis_Obr
+                && this.TipoUtilFin_Obr == other.TipoUtilFin_Obr
+                && this.FoneEntr_obr == other.FoneEntr_obr
+                && this.FaxEntr_obr == other.FaxEntr_obr
+                && this.MesReplanejar_obr == other.MesReplanejar_obr
+                && this.ContaPlc_obr == other.ContaPlc_obr
+                && this.ContaBanco_obr == other.ContaBanco_obr
+                && this.NumeroBanco_obr == other.NumeroBanco_obr
+                && this.Carteira_obr == other.Carteira_obr
+                && this.LotacaoFolha_obr == other.LotacaoFolha_obr
+                && this.CEI_obr == other.CEI_obr
+                && this.NumCid_obr == other.NumCid_obr
+                && this.NumCidEntr_obr == other.NumCidEntr_obr
+                && this.PorcTolEntrega_obr == other.PorcTolEntrega_obr
+                && this.ContaBancoPg_obr == other.ContaBancoPg_obr
+                && this.NumeroBancoPg_obr == other.NumeroBancoPg_obr
+                && this.Empresa_obr == other.Empresa_obr
+                && this.NumeroBancoAdm_obr == other.NumeroBancoAdm_obr
+                && this.ContaBancoAdm_obr == other.ContaBancoAdm_obr
+                && this.CarteiraAdm_obr == other.CarteiraAdm_obr
+                && this.ValidaFeriado_Obr == other.ValidaFeriado_Obr
+                && this.NumSet_obr == other.NumSet_obr
+                && this.NumContEmpree_obr == other.NumContEmpree_obr
+                && this.NumEmpree_obr == other.NumEmpree_obr
+                && this.ReajusteAnual_obr == other.ReajusteAnual_obr
+                && this.DataLancamento_obr == other.DataLancamento_obr
+                && this.NumCreci_obr == other.NumCreci_obr
+                && this.TipoCreci_obr == other.TipoCreci_obr
+                && this.FimAnuncio_obr == other.FimAnuncio_obr
+                && this.DiaUtil_Obr == other.DiaUtil_Obr
+                && this.EmpresaIntermediadora_Obr == other.EmpresaIntermediadora_Obr
+                && this.EmpSet_obr == other.EmpSet_obr
+                && this.CustoDesembolso_Obr == other.CustoDesembolso_Obr
+                && this.DDDFone_Obr == other.DDDFone_Obr
+                && this.DDDFoneEntr_Obr == other.DDDFoneEntr_Obr
+                && this.DDDFax_Obr == other.DDDFax_Obr
+                && this.DDDFaxEnt_Obr == other.DDDFaxEnt_Obr
+                && this.BoletoDetalhado_obr == other.BoletoDetalhado_obr
+                && this.PorcTxAdm_Obr == other.PorcTxAdm_Obr
+                && this.FecharMesAutomatico_obr == other.FecharMesAutomatico_obr
+                && this.TipoCaucaoTxAdm_Obr == other.TipoCaucaoTxAdm_Obr
+                && this.CaucaoTxAdm_Obr == other.CaucaoTxAdm_Obr
+                && this.ImpostosTxAdm_Obr == other.ImpostosTxAdm_Obr
+                && this.NumPcbObra_obr == other.NumPcbObra_obr
+                && this.NumPcbAdm_obr == other.NumPcbAdm_obr
+                && this.NumPcbAvulso_obr == other.NumPcbAvulso_obr
+                && this.AtInat_obr == other.AtInat_obr
+                && this.TipoTxAdm_Obr == other.TipoTxAdm_Obr
+                && this.ApropriarCustoDtPgto_Obr == other.ApropriarCustoDtPgto_Obr
+                && this.ProcessoPago_Obr == other.ProcessoPago_Obr
+                && this.NumeroBancoBI_obr == other.NumeroBancoBI_obr
+                && this.ContaBi_obr == other.ContaBi_obr
+                && this.PorcTotPrecoUnit_Obr == other.PorcTotPrecoUnit_Obr
+                && this.ApontSiAplic_obr == other.ApontSiAplic_obr
+                && this.ControlaEstornoPL_obr == other.ControlaEstornoPL_obr
+                && this.FiscFolha_obr == other.FiscFolha_obr
+                && this.ParcCustaAdm_obr == other.ParcCustaAdm_obr
+                && this.ConvenioBancoPg_obr == other.ConvenioBancoPg_obr
+                && this.controlaValorLimite_obr == other.controlaValorLimite_obr
+                && this.PorcInadimp_obr == other.PorcInadimp_obr
+                && this.ControleSolicitacao_obr == other.ControleSolicitacao_obr
+                && this.ObraTipoDepart_Obr == other.ObraTipoDepart_Obr
+                && this.CodGrupoContabil_obr == other.CodGrupoContabil_obr
+                && this.ControlaServExterno_obr == other.ControlaServExterno_obr
+                && this.MaxParcelamento_obr == other.MaxParcelamento_obr
+                && this.ModalidadesCartao_obr == other.ModalidadesCartao_obr
+                && this.fiscControleFin_obr == other.fiscControleFin_obr
+                && this.CodPesObra_obr == other.CodPesObra_obr
+                && this.PorcTotPrecoUnitReducao_Obr == other.PorcTotPrecoUnitReducao_Obr
+                && this.NumPcbAvulsoPIX_obr == other.NumPcbAvulsoPIX_obr;
         }
 
         /// <summary>

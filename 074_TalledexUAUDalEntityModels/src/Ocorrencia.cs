@@ -27,13 +27,14 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
         
         /// <summary>
-        /// Equality is decided by comparing hash codes, which cover Num_oco and Descr_oco.
+        /// Equality compares Num_oco and Descr_oco, the two columns that are hashed.
         /// </summary>
         public Boolean Equals(IOcorrencia other)
         {
             if (other is null)
                 return false;
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Num_oco == other.Num_oco
+                && this.Descr_oco == other.Descr_oco;
         }
         
         /// <summary>

@@ -43,7 +43,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return NumOca_oap == other.NumOca_oap
+                && TipoPar_oap == other.TipoPar_oap;
         }
 
         /// <summary>

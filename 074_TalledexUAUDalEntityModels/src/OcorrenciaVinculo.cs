@@ -61,9 +61,16 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // Equality is hash equality. The cast throws if the other object does not implement
-      // IDataBase.
-      return GetHashCode() == ((IDataBase)other).GetHashCode();
+      // Compares every field that GetHashCode folds in.
+      return Num_ocv == other.Num_ocv
+        && NumDoc_ocv == other.NumDoc_ocv
+        && Obs_ocv == other.Obs_ocv
+        && UsrCad_ocv == other.UsrCad_ocv
+        && DataCad_ocv == other.DataCad_ocv
+        && Status_ocv == other.Status_ocv
+        && NumVtwf_ocv == other.NumVtwf_ocv
+        && NumOco_ocv == other.NumOco_ocv
+        && Empresa_ocv == other.Empresa_ocv;
     }
 
     public override int GetHashCode()

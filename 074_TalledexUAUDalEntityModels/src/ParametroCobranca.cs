@@ -104,15 +104,46 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Records are equal when their hash codes match. The other implementation must hash the
-        /// same 33 fields in the same order.
+        /// Records are equal when the 33 fields hashed in GetHashCode all match.
         /// </summary>
         public bool Equals(IParametroCobranca other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Anexos_pcb == other.Anexos_pcb
+                && AtInat_pcb == other.AtInat_pcb
+                && BancoCbc_pcb == other.BancoCbc_pcb
+                && BoletoHibrido_pcb == other.BoletoHibrido_pcb
+                && CarteiraCbc_pcb == other.CarteiraCbc_pcb
+                && CedenteRemessa_pcb == other.CedenteRemessa_pcb
+                && CobCompartilhada_pcb == other.CobCompartilhada_pcb
+                && Config01_pcb == other.Config01_pcb
+                && Config02_pcb == other.Config02_pcb
+                && Config03_pcb == other.Config03_pcb
+                && Config04_pcb == other.Config04_pcb
+                && Config05_pcb == other.Config05_pcb
+                && Config06_pcb == other.Config06_pcb
+                && Config07_pcb == other.Config07_pcb
+                && Config08_pcb == other.Config08_pcb
+                && Config09_pcb == other.Config09_pcb
+                && Config10_pcb == other.Config10_pcb
+                && Config11_pcb == other.Config11_pcb
+                && Config12_pcb == other.Config12_pcb
+                && ContaBanco_pcb == other.ContaBanco_pcb
+                && DataCad_pcb == other.DataCad_pcb
+                && Descr_pcb == other.Descr_pcb
+                && EmpAlterRemessa_pcb == other.EmpAlterRemessa_pcb
+                && Empresa_pcb == other.Empresa_pcb
+                && GeraArqAux_pcb == other.GeraArqAux_pcb
+                && ImprimirBoleto_pcb == other.ImprimirBoleto_pcb
+                && NumeroBanco_pcb == other.NumeroBanco_pcb
+                && NumMensImpMbl_pcb == other.NumMensImpMbl_pcb
+                && NumMensMbl_pcb == other.NumMensMbl_pcb
+                && Num_pcb == other.Num_pcb
+                && TipoCobrancaCbc_pcb == other.TipoCobrancaCbc_pcb
+                && UsarIntermediarioDigital_pcb == other.UsarIntermediarioDigital_pcb
+                && UsrCad_pcb == other.UsrCad_pcb;
         }
 
         public override int GetHashCode()

@@ -57,15 +57,20 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Hash-based equality, so two rows with the same key but a different registering user are
-        /// not equal.
+        /// Compares every hashed field, so two rows with the same key but a different registering
+        /// user are not equal.
         /// </summary>
         public bool Equals(IParametroCobrancaObraTipoParc other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return TipoParc_pot == other.TipoParc_pot
+                && Empresa_pot == other.Empresa_pot
+                && Obra_pot == other.Obra_pot
+                && NumPcb_pot == other.NumPcb_pot
+                && UsrCad_pot == other.UsrCad_pot
+                && DataCad_pot == other.DataCad_pot;
         }
 
         public override int GetHashCode()

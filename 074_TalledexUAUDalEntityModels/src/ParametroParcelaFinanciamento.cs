@@ -43,8 +43,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public byte PadraoCobrancaObra_ppf { get; set; }
 
         /// <summary>
-        /// The hash is declared before Equals, which depends on it. Equality uses all five fields,
-        /// including the key.
+        /// All five fields are hashed, including the key. Equals compares the same five fields.
         /// </summary>
         public override int GetHashCode() =>
             HashCode.Start
@@ -64,7 +63,11 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return NumParam_ppf == other.NumParam_ppf
+                && TipoCusta_ppf == other.TipoCusta_ppf
+                && DiaVencimento_ppf == other.DiaVencimento_ppf
+                && Competencia_ppf == other.Competencia_ppf
+                && PadraoCobrancaObra_ppf == other.PadraoCobrancaObra_ppf;
         }
     }
 }

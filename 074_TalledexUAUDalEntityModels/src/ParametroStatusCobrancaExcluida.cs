@@ -51,15 +51,16 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality compares hash codes only, so the other instance must hash these three fields in
-        /// this order.
+        /// Equality compares the three hashed identifiers.
         /// </summary>
         public bool Equals(IParametroStatusCobrancaExcluida other)
         {
             if (other is null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return NumParam_psce == other.NumParam_psce
+                && IdParamParcFin_psce == other.IdParamParcFin_psce
+                && IdStatusCobranca_psce == other.IdStatusCobranca_psce;
         }
     }
 }

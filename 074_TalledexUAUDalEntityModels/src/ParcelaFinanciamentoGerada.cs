@@ -64,8 +64,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string UsrCad_pfg { get; set; }
 
         /// <summary>
-        /// Every property is folded into the hash, and Equals relies on it. A new property must be
-        /// added here, or records that differ only in it will compare equal.
+        /// Every property is folded into the hash and compared in Equals. A new property must be
+        /// added to both, or records that differ only in it will compare equal.
         /// </summary>
         public override int GetHashCode()
         {
@@ -106,9 +106,22 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            // Two records are equal when their hashes match. Any implementation of the interface
-            // counts, as long as its GetHashCode covers the same data.
-            return GetHashCode() == other.GetHashCode();
+            // Two records are equal when every hashed field matches. Any implementation of the
+            // interface counts.
+            return Empresa_pfg == other.Empresa_pfg
+                && Obra_pfg == other.Obra_pfg
+                && NumVend_pfg == other.NumVend_pfg
+                && NumParc_pfg == other.NumParc_pfg
+                && NumParcGer_pfg == other.NumParcGer_pfg
+                && Tipo_pfg == other.Tipo_pfg
+                && Competencia_pfg == other.Competencia_pfg
+                && DataVcto_pfg == other.DataVcto_pfg
+                && ValorParc_pfg == other.ValorParc_pfg
+                && ValorFinAtual_pfg == other.ValorFinAtual_pfg
+                && DataCad_pfg == other.DataCad_pfg
+                && DataCalc_pfg == other.DataCalc_pfg
+                && IdParamVendaFin_pfg == other.IdParamVendaFin_pfg
+                && UsrCad_pfg == other.UsrCad_pfg;
         }
 
     }

@@ -9,7 +9,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
   /// <summary>
   /// Installment sold to a supplier-finance partner. It carries no key or DataMember attributes and
-  /// does not implement IDataBase. Equality is by hash.
+  /// does not implement IDataBase. Equality compares every hashed field.
   /// </summary>
   [TableAttribute("ParcelaRiscoSacado")]
   [DataContract]
@@ -64,9 +64,24 @@ namespace Talledex.UAU.Dal.Entity.Models
         return false;
       }
 
-      // Because of the cast to object, this compares against the other instance's virtual
-      // GetHashCode, which works for any implementation without throwing.
-      return GetHashCode() == ((object)other).GetHashCode();
+      // Compares every field that GetHashCode folds in, in the same order.
+      return CodPesOperacao_prs == other.CodPesOperacao_prs
+        && DataCad_prs == other.DataCad_prs
+        && DtAlongada_prs == other.DtAlongada_prs
+        && DtProrrogacao_prs == other.DtProrrogacao_prs
+        && Empresa_prs == other.Empresa_prs
+        && IdCrs_prs == other.IdCrs_prs
+        && Id_prs == other.Id_prs
+        && NumParc_prs == other.NumParc_prs
+        && NumProc_prs == other.NumProc_prs
+        && Obra_prs == other.Obra_prs
+        && StatusBoletoProc_prs == other.StatusBoletoProc_prs
+        && StatusEnvio_prs == other.StatusEnvio_prs
+        && TipoChqProcNovo_prs == other.TipoChqProcNovo_prs
+        && TipoChqProc_prs == other.TipoChqProc_prs
+        && TipopagParcProc_prs == other.TipopagParcProc_prs
+        && TrackingId_prs == other.TrackingId_prs
+        && UsrCad_prs == other.UsrCad_prs;
     }
 
     public override int GetHashCode()

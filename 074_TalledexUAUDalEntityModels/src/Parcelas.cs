@@ -94,11 +94,26 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Tipo_par == other.Tipo_par
+                && Descricao_par == other.Descricao_par
+                && AtInat_par == other.AtInat_par
+                && DataCad_par == other.DataCad_par
+                && TipoPara_par == other.TipoPara_par
+                && UsrCad_par == other.UsrCad_par
+                && CategParc_par == other.CategParc_par
+                && ForaIRPF_par == other.ForaIRPF_par
+                && DesconsiderarNoDescQuitacao_par == other.DesconsiderarNoDescQuitacao_par
+                && DesconsiderarNoEnvioPorEmail_par == other.DesconsiderarNoEnvioPorEmail_par
+                && DesconsiderarNoRateioCobranca_par == other.DesconsiderarNoRateioCobranca_par
+                && CategMovFin_par == other.CategMovFin_par
+                && Financiamento_par == other.Financiamento_par
+                && Cap_par == other.Cap_par
+                && TipoSerie_par == other.TipoSerie_par
+                && AplicarCurvaObra_par == other.AplicarCurvaObra_par;
         }
 
         /// <summary>
-        /// Every property is hashed, and Equals compares only these hashes. Keep this list in step
+        /// Every property is hashed, and Equals compares the same fields. Keep both lists in step
         /// with the properties, or an omitted field stops affecting equality.
         /// </summary>
         public override int GetHashCode()

@@ -72,7 +72,17 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Num_pcr == other.Num_pcr
+                && Empresa_pcr == other.Empresa_pcr
+                && Obra_pcr == other.Obra_pcr
+                && NumVend_pcr == other.NumVend_pcr
+                && Tipo_pcr == other.Tipo_pcr
+                && NumParc_pcr == other.NumParc_pcr
+                && NumParcGer_pcr == other.NumParcGer_pcr
+                && NumVhist_pcr == other.NumVhist_pcr
+                && TipoOrigem_pcr == other.TipoOrigem_pcr
+                && NumParcOrigem_pcr == other.NumParcOrigem_pcr
+                && NumParcGerOrigem_pcr == other.NumParcGerOrigem_pcr;
         }
 
         /// <summary>

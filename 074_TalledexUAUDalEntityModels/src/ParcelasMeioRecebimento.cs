@@ -55,12 +55,18 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Num_Pmr == other.Num_Pmr
+                && NumMdr_Pmr == other.NumMdr_Pmr
+                && TipoPar_Pmr == other.TipoPar_Pmr
+                && Empresa_Pmr == other.Empresa_Pmr
+                && Obra_Pmr == other.Obra_Pmr
+                && UsrCad_Pmr == other.UsrCad_Pmr
+                && DataCad_Pmr == other.DataCad_Pmr;
         }
 
         /// <summary>
-        /// All properties, including the key and the registration date, are hashed, and equality
-        /// compares the resulting hashes. Add any new property here.
+        /// All properties, including the key and the registration date, are hashed, and Equals
+        /// compares the same properties. Add any new property to both.
         /// </summary>
         public override int GetHashCode()
         {

@@ -71,7 +71,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// Has no DataMember, so it is left out of serialization, yet it still feeds the hash and
-        /// therefore equality.
+        /// equality.
         /// </summary>
         public DateTime DataAtivacao_pen { get; set; }
 
@@ -85,9 +85,23 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Equality is decided by comparing hash codes, so two different records whose hashes
-            // collide will compare equal.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Equality is decided by comparing every field that GetHashCode folds in.
+            return this.QuemR_Pen == other.QuemR_Pen
+                && this.QdoL_pen == other.QdoL_pen
+                && this.Num_pen == other.Num_pen
+                && this.Desc_pen == other.Desc_pen
+                && this.QuemL_pen == other.QuemL_pen
+                && this.QdoR_pen == other.QdoR_pen
+                && this.DtPrev_pen == other.DtPrev_pen
+                && this.Status_pen == other.Status_pen
+                && this.ComEmail_pen == other.ComEmail_pen
+                && this.NumDoc_pen == other.NumDoc_pen
+                && this.Empresa_pen == other.Empresa_pen
+                && this.DtAviso_pen == other.DtAviso_pen
+                && this.HrAviso_pen == other.HrAviso_pen
+                && this.CodCateg_pen == other.CodCateg_pen
+                && this.Obs_pen == other.Obs_pen
+                && this.DataAtivacao_pen == other.DataAtivacao_pen;
         }
 
         public override int GetHashCode()

@@ -209,8 +209,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public byte StatusTituloHCM_pfh { get; set; }
 
         /// <summary>
-        /// Equality with another IPendenciaFinanceiraHCM compares the hashes over the fields listed
-        /// in GetHashCode. A null argument gives false.
+        /// Equality with another IPendenciaFinanceiraHCM compares each of the fields listed in
+        /// GetHashCode. A null argument gives false.
         /// </summary>
         public bool Equals(IPendenciaFinanceiraHCM other)
         {
@@ -219,7 +219,59 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Num_pfh == other.Num_pfh
+                && NumIefh_pfh == other.NumIefh_pfh
+                && Empresa_pfh == other.Empresa_pfh
+                && EmpresaHCM_pfh == other.EmpresaHCM_pfh
+                && FilialHCM_pfh == other.FilialHCM_pfh
+                && DhiPen_pfh == other.DhiPen_pfh
+                && TipTit_pfh == other.TipTit_pfh
+                && CodFor_pfh == other.CodFor_pfh
+                && TipTis_pfh == other.TipTis_pfh
+                && CodCif_pfh == other.CodCif_pfh
+                && CodTrs_pfh == other.CodTrs_pfh
+                && SerNfi_pfh == other.SerNfi_pfh
+                && VncTit_pfh == other.VncTit_pfh
+                && ValTit_pfh == other.ValTit_pfh
+                && TipCol_pfh == other.TipCol_pfh
+                && NumCad_pfh == other.NumCad_pfh
+                && CodCal_pfh == other.CodCal_pfh
+                && TipCal_pfh == other.TipCal_pfh
+                && IniPer_pfh == other.IniPer_pfh
+                && IniFer_pfh == other.IniFer_pfh
+                && DatDem_pfh == other.DatDem_pfh
+                && CodDep_pfh == other.CodDep_pfh
+                && CodSin_pfh == other.CodSin_pfh
+                && RatGps_pfh == other.RatGps_pfh
+                && ObsTit_pfh == other.ObsTit_pfh
+                && StsOpr_pfh == other.StsOpr_pfh
+                && TipAgr_pfh == other.TipAgr_pfh
+                && CodRed_pfh == other.CodRed_pfh
+                && CtaFin_pfh == other.CtaFin_pfh
+                && CodNtg_pfh == other.CodNtg_pfh
+                && CodCcu_pfh == other.CodCcu_pfh
+                && CodRat_pfh == other.CodRat_pfh
+                && OriGps_pfh == other.OriGps_pfh
+                && CodOem_pfh == other.CodOem_pfh
+                && DatEnt_pfh == other.DatEnt_pfh
+                && DatEmi_pfh == other.DatEmi_pfh
+                && ModPag_pfh == other.ModPag_pfh
+                && FilSap_pfh == other.FilSap_pfh
+                && GruCon_pfh == other.GruCon_pfh
+                && CodRec_pfh == other.CodRec_pfh
+                && TitTer_pfh == other.TitTer_pfh
+                && CodUsu_pfh == other.CodUsu_pfh
+                && CodBan_pfh == other.CodBan_pfh
+                && CodAge_pfh == other.CodAge_pfh
+                && NumTit_pfh == other.NumTit_pfh
+                && IdProc_pfh == other.IdProc_pfh
+                && TipOpe_pfh == other.TipOpe_pfh
+                && UsrCad_pfh == other.UsrCad_pfh
+                && DtCad_pfh == other.DtCad_pfh
+                && Status_pfh == other.Status_pfh
+                && LogErros_pfh == other.LogErros_pfh
+                && StatusTituloHCM_pfh == other.StatusTituloHCM_pfh
+                && Anexos_pfh == other.Anexos_pfh;
         }
 
         /// <summary>
@@ -230,7 +282,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override int GetHashCode()
         {
             // Each Hash call returns the combined value, which must be reassigned. Omitting the
-            // assignment removes that field from equality.
+            // assignment removes that field from the hash.
             HashCode hashCode = HashCode.Start;
             hashCode = hashCode.Hash(Num_pfh);
             hashCode = hashCode.Hash(NumIefh_pfh);

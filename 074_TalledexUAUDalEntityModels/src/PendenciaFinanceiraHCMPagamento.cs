@@ -48,16 +48,31 @@ public class PendenciaFinanceiraHCMPagamento : IPendenciaFinanceiraHCMPagamento,
     public string TipoDescr { get; set; }
 
     /// <summary>
-    /// Equality is decided by hash alone, so records whose field combinations produce the same hash
-    /// compare equal. valorItemProcesso, FormaDescr and TipoDescr are not hashed, so records
-    /// differing only in those fields are equal.
+    /// Equality compares each of the fields hashed in GetHashCode. valorItemProcesso, FormaDescr
+    /// and TipoDescr are neither hashed nor compared, so records differing only in those fields are
+    /// equal.
     /// </summary>
     public bool Equals(PendenciaFinanceiraHCMPagamento other)
     {
         if (other == null)
             return false;
 
-        return this.GetHashCode() == other.GetHashCode();
+        return this.Num_pfhp == other.Num_pfhp
+            && this.NumPfh_pfhp == other.NumPfh_pfhp
+            && this.NumPfhr_pfhp == other.NumPfhr_pfhp
+            && this.EmpresaProc_pfhp == other.EmpresaProc_pfhp
+            && this.ObraProc_pfhp == other.ObraProc_pfhp
+            && this.NumProc_pfhp == other.NumProc_pfhp
+            && this.CodForn_pfhp == other.CodForn_pfhp
+            && this.EmpresaBanco_pfhp == other.EmpresaBanco_pfhp
+            && this.NumeroBanco_pfhp == other.NumeroBanco_pfhp
+            && this.ContaBanco_pfhp == other.ContaBanco_pfhp
+            && this.ConvenioConta_pfhp == other.ConvenioConta_pfhp
+            && this.TipoChq_pfhp == other.TipoChq_pfhp
+            && this.FormaPgto_pfhp == other.FormaPgto_pfhp
+            && this.TipoPgto_pfhp == other.TipoPgto_pfhp
+            && this.Grupo_pfhp == other.Grupo_pfhp
+            && this.NossoNumero_pfhp == other.NossoNumero_pfhp;
     }
 
     /// <summary>

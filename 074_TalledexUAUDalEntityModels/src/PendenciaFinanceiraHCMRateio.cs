@@ -130,7 +130,50 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (((object)other) == null) return false;
             // Only the typed overload exists here; Equals(object) is not overridden, so
             // collections that call the object overload fall back to reference equality.
-            return GetHashCode() == other.GetHashCode();
+            // The fields compared are exactly those hashed in GetHashCode.
+            return this.Num_pfhr == other.Num_pfhr
+                && this.NumPfh_pfhr == other.NumPfh_pfhr
+                && this.DhiPen_pfhr == other.DhiPen_pfhr
+                && this.TipTit_pfhr == other.TipTit_pfhr
+                && this.CodFor_pfhr == other.CodFor_pfhr
+                && this.CodRat_pfhr == other.CodRat_pfhr
+                && this.CodCcu_pfhr == other.CodCcu_pfhr
+                && this.CodPrj_pfhr == other.CodPrj_pfhr
+                && this.CodFas_pfhr == other.CodFas_pfhr
+                && this.CodRed_pfhr == other.CodRed_pfhr
+                && this.CtaFin_pfhr == other.CtaFin_pfhr
+                && this.TipTis_pfhr == other.TipTis_pfhr
+                && this.CodCif_pfhr == other.CodCif_pfhr
+                && this.CodTrs_pfhr == other.CodTrs_pfhr
+                && this.SerNfi_pfhr == other.SerNfi_pfhr
+                && this.VncTit_pfhr == other.VncTit_pfhr
+                && this.TipCol_pfhr == other.TipCol_pfhr
+                && this.NumCad_pfhr == other.NumCad_pfhr
+                && this.CodCal_pfhr == other.CodCal_pfhr
+                && this.IniPer_pfhr == other.IniPer_pfhr
+                && this.IniFer_pfhr == other.IniFer_pfhr
+                && this.DatDem_pfhr == other.DatDem_pfhr
+                && this.CodDep_pfhr == other.CodDep_pfhr
+                && this.CodSin_pfhr == other.CodSin_pfhr
+                && this.RatGps_pfhr == other.RatGps_pfhr
+                && this.StsOpr_pfhr == other.StsOpr_pfhr
+                && this.TipAgr_pfhr == other.TipAgr_pfhr
+                && this.CodNtg_pfhr == other.CodNtg_pfhr
+                && this.ValRat_pfhr == other.ValRat_pfhr
+                && this.NumTit_pfhr == other.NumTit_pfhr
+                && this.OriGps_pfhr == other.OriGps_pfhr
+                && this.CodOem_pfhr == other.CodOem_pfhr
+                && this.DatEnt_pfhr == other.DatEnt_pfhr
+                && this.DatEmi_pfhr == other.DatEmi_pfhr
+                && this.ModPag_pfhr == other.ModPag_pfhr
+                && this.FilSap_pfhr == other.FilSap_pfhr
+                && this.TipCif_pfhr == other.TipCif_pfhr
+                && this.CodUsu_pfhr == other.CodUsu_pfhr
+                && this.UsrCad_pfhr == other.UsrCad_pfhr
+                && this.DtCad_pfhr == other.DtCad_pfhr
+                && this.Status_pfhr == other.Status_pfhr
+                && this.LogErros_pfhr == other.LogErros_pfhr
+                && this.Anexos_pfhr == other.Anexos_pfhr;
         }
 
         /// <summary>

@@ -42,9 +42,15 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IPessoaChavePix other)
         {
             if (((object)other) == null) return false;
-            // Equal hashes mean equal, so a hash collision between two different keys would also
-            // count as equal.
-            return GetHashCode() == other.GetHashCode();
+            // Compares the same fields that GetHashCode hashes.
+            return this.AtInat_pespix == other.AtInat_pespix
+                && this.Chave_pespix == other.Chave_pespix
+                && this.CodPes_pespix == other.CodPes_pespix
+                && this.DataCad_pespix == other.DataCad_pespix
+                && this.Num_pespix == other.Num_pespix
+                && this.Padrao_pespix == other.Padrao_pespix
+                && this.TipoChave_pespix == other.TipoChave_pespix
+                && this.UsrCad_pespix == other.UsrCad_pespix;
         }
 
         /// <summary>

@@ -51,7 +51,13 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IPlanilhaCronograma other)
         {
             if (((object)other) == null) return false;
-            return GetHashCode() == other.GetHashCode();
+            return this.Empresa_plm == other.Empresa_plm
+                && this.Obra_plm == other.Obra_plm
+                && this.NumOrca_plm == other.NumOrca_plm
+                && this.Serv_plm == other.Serv_plm
+                && this.Item_plm == other.Item_plm
+                && this.Periodo_plm == other.Periodo_plm
+                && this.Qtde_plm.Equals(other.Qtde_plm);
         }
 
         /// <summary>

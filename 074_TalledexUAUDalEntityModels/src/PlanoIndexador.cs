@@ -39,7 +39,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public Int16 GrupoIdx_pidx { get; set; }
 
         /// <summary>
-        /// Equality uses the hash of the key fields only, since every field here is a key.
+        /// Equality compares the six key fields, which are every field here and exactly those
+        /// hashed.
         /// </summary>
         public override bool Equals(object obj)
         {
@@ -48,7 +49,12 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IPlanoIndexador other)
         {
             if (((object)other) == null) return false;
-            return GetHashCode() == other.GetHashCode();
+            return this.Empresa_pidx == other.Empresa_pidx
+                && this.NumVen_pidx == other.NumVen_pidx
+                && this.ObraVen_pidx == other.ObraVen_pidx
+                && this.Data_pidx == other.Data_pidx
+                && this.IdxReaj_pidx == other.IdxReaj_pidx
+                && this.GrupoIdx_pidx == other.GrupoIdx_pidx;
         }
 
         /// <summary>
@@ -59,7 +65,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         ///   </returns>
         public override int GetHashCode()
         {
-            // Fields are hashed in key order; two keys that collide are treated as the same plan.
+            // Fields are hashed in key order.
             var hash = HashCode.Start;
             hash = hash.Hash(this.Empresa_pidx);
             hash = hash.Hash(this.NumVen_pidx);

@@ -31,9 +31,11 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IProdutos other)
         {
             if (((object)other) == null) return false;
-            // Description and unit are in the hash, so two copies of one product number with
-            // edited text are not equal.
-            return GetHashCode() == other.GetHashCode();
+            // Description and unit are compared, as they are in the hash, so two copies of one
+            // product number with edited text are not equal.
+            return this.NumProd_psc == other.NumProd_psc
+                && this.Descricao_psc == other.Descricao_psc
+                && this.Unidade_psc == other.Unidade_psc;
         }
 
         /// <summary>

@@ -44,9 +44,12 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Compares hash codes through the interface, so the result depends on how the other
-            // object hashes itself.
-            return this.GetHashCode() == other.GetHashCode();
+            // Compares, through the interface, the five properties hashed in GetHashCode.
+            return this.NumForm_Quest == other.NumForm_Quest
+                && this.DataCad_Quest == other.DataCad_Quest
+                && this.UsrCad_Quest == other.UsrCad_Quest
+                && this.Identificador_Quest == other.Identificador_Quest
+                && this.DataAplica_Quest == other.DataAplica_Quest;
         }
 
         public override int GetHashCode()

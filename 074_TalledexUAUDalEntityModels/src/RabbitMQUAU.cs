@@ -59,11 +59,18 @@ namespace Talledex.UAU.Dal.Entity.Models
 		public bool Equals(IRabbitMQUAU other)
         {
             if (other == null) return false;
-            // Equality is decided only by comparing hash codes, so two records with different
-            // field values that happen to hash to the same int are reported equal. Changing any
-            // field changes the result, so a record stored in a HashSet or used as a dictionary
-            // key must not be mutated while it is held there.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Equality compares every field that GetHashCode folds in. Changing any field changes
+            // the result and the hash, so a record stored in a HashSet or used as a dictionary key
+            // must not be mutated while it is held there.
+            return Num_rmq == other.Num_rmq
+                && Host_rmq == other.Host_rmq
+                && Porta_rmq == other.Porta_rmq
+                && User_rmq == other.User_rmq
+                && Senha_rmq == other.Senha_rmq
+                && DataCriacao_rmq == other.DataCriacao_rmq
+                && UsuarioCriacao_rmq == other.UsuarioCriacao_rmq
+                && DataAlteracao_rmq == other.DataAlteracao_rmq
+                && UsuarioAlteracao_rmq == other.UsuarioAlteracao_rmq;
         }
 
         public override bool Equals(object obj)
@@ -74,7 +81,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         /// <summary>
         /// Every property is folded into the hash, including the password and the audit fields, so
         /// editing the modification date or user makes an otherwise identical record unequal. A
-        /// property added to the class must also be added here, or Equals will ignore it.
+        /// property added to the class must also be added here and to Equals.
         /// </summary>
         public override int GetHashCode()
         {
@@ -471,20 +478,53 @@ namespace Talledex.UAU.Dal.Entity.Models
         public bool Equals(IRecebidas other)
         {
             if (other == null) return false;
-            // Same rule as RabbitMQUAU: equality is hash-code equality over every field, not over
-            // the key columns alone. Two rows with the same composite key but a different payment
-            // value or audit field compare unequal.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Same rule as RabbitMQUAU: equality compares every hashed field, not the key columns
+            // alone. Two rows with the same composite key but a different payment value or audit
+            // field compare unequal.
+            return Empresa_rec == other.Empresa_rec && NumVend_Rec == other.NumVend_Rec && Obra_Rec == other.Obra_Rec
+                && NumParc_Rec == other.NumParc_Rec && ParcType_Rec == other.ParcType_Rec && Tipo_Rec == other.Tipo_Rec
+                && NumParcGer_Rec == other.NumParcGer_Rec && NumReceb_Rec == other.NumReceb_Rec && Data_Rec == other.Data_Rec
+                && PorcentVl_Rec == other.PorcentVl_Rec && Valor_Rec == other.Valor_Rec && ValorConf_Rec == other.ValorConf_Rec
+                && VlCorrecao_Rec == other.VlCorrecao_Rec && VlCorrecaoConf_Rec == other.VlCorrecaoConf_Rec && VlMulta_Rec == other.VlMulta_Rec
+                && VlMultaConf_Rec == other.VlMultaConf_Rec && VlJurosParc_Rec == other.VlJurosParc_Rec && VlJurosParcConf_Rec == other.VlJurosParcConf_Rec
+                && VlJuros_Rec == other.VlJuros_Rec && VlJurosConf_Rec == other.VlJurosConf_Rec && VlDesconto_Rec == other.VlDesconto_Rec
+                && VlDescontoConf_Rec == other.VlDescontoConf_Rec && VlAcresConf_Rec == other.VlAcresConf_Rec && VlAcres_Rec == other.VlAcres_Rec
+                && Status_Rec == other.Status_Rec && User_Rec == other.User_Rec && UserDesc_Rec == other.UserDesc_Rec
+                && OrigParc_Rec == other.OrigParc_Rec && DataVenci_Rec == other.DataVenci_Rec && Cliente_Rec == other.Cliente_Rec
+                && EParte_Rec == other.EParte_Rec && JurosParc_Rec == other.JurosParc_Rec && ComoParc_Rec == other.ComoParc_Rec
+                && IdxReaj_Rec == other.IdxReaj_Rec && AmortParc_Rec == other.AmortParc_Rec && BegEndParc_Rec == other.BegEndParc_Rec
+                && DtIdxParc_Rec == other.DtIdxParc_Rec && DtJurParc_Rec == other.DtJurParc_Rec && Cap_Rec == other.Cap_Rec
+                && TotParc_Rec == other.TotParc_Rec && DtParc_Rec == other.DtParc_Rec && ValorResiduo_Rec == other.ValorResiduo_Rec
+                && GrupoIdx_Rec == other.GrupoIdx_Rec && GrupoParc_Rec == other.GrupoParc_Rec && DtCalReaj_Rec == other.DtCalReaj_Rec
+                && VlrDescAdiant_Rec == other.VlrDescAdiant_Rec && VlCorrecaoAtrConf_Rec == other.VlCorrecaoAtrConf_Rec && VlCorrecaoAtr_Rec == other.VlCorrecaoAtr_Rec
+                && CapCorrecaoAtr_Rec == other.CapCorrecaoAtr_Rec && CapJuros_Rec == other.CapJuros_Rec && CapCorrecao_Rec == other.CapCorrecao_Rec
+                && CapMulta_Rec == other.CapMulta_Rec && CapJurosAtr_Rec == other.CapJurosAtr_Rec && CapAcrescimo_Rec == other.CapAcrescimo_Rec
+                && CapDesconto_Rec == other.CapDesconto_Rec && Anexos_Rec == other.Anexos_Rec && CapDescontoAntec_Rec == other.CapDescontoAntec_Rec
+                && VlJurosParcEmb_Rec == other.VlJurosParcEmb_Rec && VlJurosParcEmbConf_Rec == other.VlJurosParcEmbConf_Rec && VlCorrecaoEmb_Rec == other.VlCorrecaoEmb_Rec
+                && VlCorrecaoEmbConf_Rec == other.VlCorrecaoEmbConf_Rec && CapTaxaBol_Rec == other.CapTaxaBol_Rec && VlTaxaBol_Rec == other.VlTaxaBol_Rec
+                && VlTaxaBolConf_Rec == other.VlTaxaBolConf_Rec && NumCtp_Rec == other.NumCtp_Rec && OrigemCusta_Rec == other.OrigemCusta_Rec
+                && CobrarMulta_rec == other.CobrarMulta_rec && CobrarJurosAtr_rec == other.CobrarJurosAtr_rec && CobrarTxAdm_rec == other.CobrarTxAdm_rec
+                && CobrarImposto_rec == other.CobrarImposto_rec && CobrarCorrecao_rec == other.CobrarCorrecao_rec && CobrarCPMF_rec == other.CobrarCPMF_rec
+                && RepassarLocador_rec == other.RepassarLocador_rec && ValDescontoCusta_rec == other.ValDescontoCusta_rec && ValDescontoCustaConf_rec == other.ValDescontoCustaConf_rec
+                && CapDescontoCusta_rec == other.CapDescontoCusta_rec && ValDescontoImposto_rec == other.ValDescontoImposto_rec && ValDescontoImpostoConf_rec == other.ValDescontoImpostoConf_rec
+                && TotParcGrupo_rec == other.TotParcGrupo_rec && DataCad_Rec == other.DataCad_Rec && DtJurosComJuros_Rec == other.DtJurosComJuros_Rec
+                && Obs_rec == other.Obs_rec && DataIniPeriodoAluguel_rec == other.DataIniPeriodoAluguel_rec && CapRepasse_Rec == other.CapRepasse_Rec
+                && NumeroBanco_rec == other.NumeroBanco_rec && ContaBanco_rec == other.ContaBanco_rec && NumPcb_rec == other.NumPcb_rec
+                && DataSegJuros_rec == other.DataSegJuros_rec && PorcSegJuros_rec == other.PorcSegJuros_rec && CarenciaAtraso_rec == other.CarenciaAtraso_rec
+                && CarenciaAtrasoCorrecao_rec == other.CarenciaAtrasoCorrecao_rec && CobrarJurosProRata_rec == other.CobrarJurosProRata_rec && TipoSeguro_rec == other.TipoSeguro_rec
+                && ValorPrincipalPrice_rec == other.ValorPrincipalPrice_rec && ValorJurosPrice_rec == other.ValorJurosPrice_rec && CobrarJurosProRataPrimeiroMes_rec == other.CobrarJurosProRataPrimeiroMes_rec
+                && CapDescontoCondicional_rec == other.CapDescontoCondicional_rec && ValDescontoCondicional_rec == other.ValDescontoCondicional_rec && ValDescontoCondicionalConf_rec == other.ValDescontoCondicionalConf_rec
+                && NumMdrPreferencial_rec == other.NumMdrPreferencial_rec;
         }
 
         /// <summary>
         /// The hash covers all properties, not just the seven key columns. A property added to the
-        /// class must be added here too, or Equals will silently ignore it.
+        /// class must be added here and to Equals too, or they will silently ignore it.
         /// </summary>
         public override int GetHashCode()
         {
-            // The fold order follows the property order. Since equality rests on this value,
-            // reordering or removing a line changes which records compare equal.
+            // The fold order follows the property order. Equals compares the same fields, so a
+            // line removed here must also be removed there.
             var hash = HashCode.Start;
 			hash = hash.Hash(Empresa_rec);
 			hash = hash.Hash(NumVend_Rec);

@@ -17,8 +17,8 @@ namespace Talledex.UAU.Dal.Entity.Models
     {
         #region Properties
         /// <summary>
-        /// Key column for the Dapper attributes; it is still part of the hash, so two rows with
-        /// different keys never compare equal unless their hashes collide.
+        /// Key column for the Dapper attributes; it is still part of the hash and of equality, so
+        /// two rows with different keys never compare equal.
         /// </summary>
         [Key]
         [DataMember(Name = "Num_rrc")]
@@ -74,9 +74,21 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            // Equality is hash equality only, so a collision makes distinct records equal; any
-            // property missing from GetHashCode does not take part in the comparison.
-            return GetHashCode() == other.GetHashCode();
+            // Equality compares the same properties that GetHashCode combines; a property added
+            // to one must be added to the other.
+            return Num_rrc == other.Num_rrc
+                && RefExtEmpreendimento_rrc == other.RefExtEmpreendimento_rrc
+                && RefExtContrato_rrc == other.RefExtContrato_rrc
+                && DataCad_rrc == other.DataCad_rrc
+                && UserCad_rrc == other.UserCad_rrc
+                && TipoOperacao_rrc == other.TipoOperacao_rrc
+                && PayloadBody_rrc == other.PayloadBody_rrc
+                && PayloadResponse_rrc == other.PayloadResponse_rrc
+                && PayloadBodyCompleto_rrc == other.PayloadBodyCompleto_rrc
+                && Empresa_rrc == other.Empresa_rrc
+                && Obra_rrc == other.Obra_rrc
+                && NumVenda_rrc == other.NumVenda_rrc
+                && NumVendaHist_rrc == other.NumVendaHist_rrc;
         }
 
         /// <summary>

@@ -48,15 +48,25 @@ namespace Talledex.UAU.Dal.Entity.Models
         #region IEquatable
 
         /// <summary>
-        /// Equality compares hashes only, so a hash collision makes distinct records equal. Null
-        /// yields false; a non-null argument that does not implement IDataBase makes the cast
-        /// throw.
+        /// Equality compares, field by field, every property hashed in GetHashCode. Null yields
+        /// false.
         /// </summary>
-        public bool Equals(IRegistroRecebiveisDomicilioBancario other) => other != default ? (GetHashCode() == ((IDataBase)other).GetHashCode()) : false;
+        public bool Equals(IRegistroRecebiveisDomicilioBancario other) => other != default
+            ? Num_rrdb == other.Num_rrdb
+                && RefExtDomicilio_rrdb == other.RefExtDomicilio_rrdb
+                && DataCad_rrdb == other.DataCad_rrdb
+                && UsrCad_rrdb == other.UsrCad_rrdb
+                && Empresa_rrdb == other.Empresa_rrdb
+                && NumPcb_rrdb == other.NumPcb_rrdb
+                && PayloadBody_rrdb == other.PayloadBody_rrdb
+                && PayloadResponse_rrdb == other.PayloadResponse_rrdb
+                && TipoOperacao_rrdb == other.TipoOperacao_rrdb
+                && PayloadBodyCompleto_rrdb == other.PayloadBodyCompleto_rrdb
+            : false;
         public override bool Equals(object obj) => Equals(obj as IRegistroRecebiveisDomicilioBancario);
         /// <summary>
-        /// Every column, including the payload texts, feeds the hash, so any edit changes equality
-        /// and a new column must be added here too.
+        /// Every column, including the payload texts, feeds the hash and Equals, so any edit changes
+        /// equality and a new column must be added here and to Equals too.
         /// </summary>
         public override int GetHashCode() =>
             HashCode.Start

@@ -50,13 +50,24 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public override bool Equals(object obj) => Equals(obj as IRegistroRecebiveisEmpreendimento);
         /// <summary>
-        /// Hash equality stands in for value equality, so colliding hashes count as equal. Null
-        /// gives false; a non-null argument without IDataBase makes the cast throw.
+        /// Equality compares, field by field, every property hashed in GetHashCode. Null gives
+        /// false.
         /// </summary>
-        public bool Equals(IRegistroRecebiveisEmpreendimento other) => other != default ? (GetHashCode() == ((IDataBase)other).GetHashCode()) : false;
+        public bool Equals(IRegistroRecebiveisEmpreendimento other) => other != default
+            ? num_rre == other.num_rre
+                && RefExtEmpreendimento_rre == other.RefExtEmpreendimento_rre
+                && DataCad_rre == other.DataCad_rre
+                && UsrCad_rre == other.UsrCad_rre
+                && Status_rre == other.Status_rre
+                && NumMapaConfigEmp_rre == other.NumMapaConfigEmp_rre
+                && PayloadBody_rre == other.PayloadBody_rre
+                && PayloadResponse_rre == other.PayloadResponse_rre
+                && TipoOperacao_rre == other.TipoOperacao_rre
+                && PayloadBodyCompleto_rre == other.PayloadBodyCompleto_rre
+            : false;
         /// <summary>
         /// All stored columns are hashed, payloads and Status_rre included, so updating any one
-        /// changes equality; keep this list in step with the properties.
+        /// changes equality; keep this list and Equals in step with the properties.
         /// </summary>
         public override int GetHashCode() =>
           HashCode.Start

@@ -62,13 +62,24 @@ namespace Talledex.UAU.Dal.Entity.Models
         public int IdentificadorEvento_rrl { get; set; }
 
         /// <summary>
-        /// Equality compares hash codes only, so two different logs whose hashes collide count as
-        /// equal.
+        /// Equality compares the same fields that GetHashCode combines, so two different logs are
+        /// never equal merely because their hashes collide.
         /// </summary>
         public bool Equals(IRegistroRecebiveisLog other)
         {
             if (other == null) { return false; }
-            return GetHashCode() == other.GetHashCode();
+            return Num_rrl == other.Num_rrl
+                && RefExtEmpreendimento_rrl == other.RefExtEmpreendimento_rrl
+                && Categoria_rrl == other.Categoria_rrl
+                && Tipo_rrl == other.Tipo_rrl
+                && Status_rrl == other.Status_rrl
+                && DataGeracao_rrl == other.DataGeracao_rrl
+                && UsrGeracao_rrl == other.UsrGeracao_rrl
+                && DataTransmissao_rrl == other.DataTransmissao_rrl
+                && UsrTransmissao_rrl == other.UsrTransmissao_rrl
+                && MotivoFalha_rrl == other.MotivoFalha_rrl
+                && PayloadBody_rrl == other.PayloadBody_rrl
+                && PayloadResponse_rrl == other.PayloadResponse_rrl;
         }
 
         public override bool Equals(object obj)

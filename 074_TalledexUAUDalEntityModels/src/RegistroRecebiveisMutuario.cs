@@ -49,13 +49,20 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality is only as strong as the hash: a collision makes unrelated borrowers compare
-        /// equal.
+        /// Equality compares the same fields that GetHashCode combines, so unrelated borrowers
+        /// never compare equal through a hash collision.
         /// </summary>
         public bool Equals(IRegistroRecebiveisMutuario other)
         {
             if (other == null) { return false; }
-            return GetHashCode() == other.GetHashCode();
+            return CodPes_rrm == other.CodPes_rrm
+                && DataCad_rrm == other.DataCad_rrm
+                && Num_rrm == other.Num_rrm
+                && PayloadBodyCompleto_rrm == other.PayloadBodyCompleto_rrm
+                && PayloadBody_rrm == other.PayloadBody_rrm
+                && PayloadResponse_rrm == other.PayloadResponse_rrm
+                && TipoOperacao_rrm == other.TipoOperacao_rrm
+                && UserCad_rrm == other.UserCad_rrm;
         }
 
         /// <summary>

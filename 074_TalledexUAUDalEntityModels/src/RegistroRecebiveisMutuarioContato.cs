@@ -46,12 +46,20 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// A null argument, or an object that does not implement the interface (via the cast in
-        /// Equals(object)), returns false.
+        /// Equals(object)), returns false. Otherwise every field that GetHashCode combines is
+        /// compared.
         /// </summary>
         public bool Equals(IRegistroRecebiveisMutuarioContato other)
         {
             if (other == null) { return false; }
-            return GetHashCode() == other.GetHashCode();
+            return Num_rrmc == other.Num_rrmc
+                && CodPes_rrmc == other.CodPes_rrmc
+                && DataCad_rrmc == other.DataCad_rrmc
+                && PayloadBody_rrmc == other.PayloadBody_rrmc
+                && PayloadResponse_rrmc == other.PayloadResponse_rrmc
+                && RefExtContato_rrmc == other.RefExtContato_rrmc
+                && TipoOperacao_rrmc == other.TipoOperacao_rrmc
+                && UserCad_rrmc == other.UserCad_rrmc;
         }
 
         /// <summary>

@@ -52,18 +52,25 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality is by hash only, so rows are equal when all nine hashed fields agree, barring
-        /// collisions.
+        /// Rows are equal exactly when all nine hashed fields agree.
         /// </summary>
         public bool Equals(IRegistroRecebiveisParcelaContrato other)
         {
             if (other == null) { return false; }
-            return GetHashCode() == other.GetHashCode();
+            return Num_rpc == other.Num_rpc
+                && RefExtEmpreendimento_rpc == other.RefExtEmpreendimento_rpc
+                && RefExtContrato_rpc == other.RefExtContrato_rpc
+                && DataCad_rpc == other.DataCad_rpc
+                && UserCad_rpc == other.UserCad_rpc
+                && TipoOperacao_rpc == other.TipoOperacao_rpc
+                && PayloadBody_rpc == other.PayloadBody_rpc
+                && PayloadResponse_rpc == other.PayloadResponse_rpc
+                && PayloadBodyCompleto_rpc == other.PayloadBodyCompleto_rpc;
         }
 
         /// <summary>
-        /// The fields are hashed in declaration order. New mapped fields must be added here too or
-        /// they will not count toward equality.
+        /// The fields are hashed in declaration order. New mapped fields must be added here and to
+        /// Equals too, or they will not count toward equality.
         /// </summary>
         public override int GetHashCode()
         {

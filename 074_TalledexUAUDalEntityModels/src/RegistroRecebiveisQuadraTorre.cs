@@ -9,8 +9,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// Maps one logged request and response for registering receivables of a development block or
-    /// tower to its table row. Equality compares field hashes, so two records are equal only when
-    /// every listed field matches.
+    /// tower to its table row. Equality compares the hashed fields, so two records are equal only
+    /// when every listed field matches.
     /// </summary>
     [Table("RegistroRecebiveisQuadraTorre")]
     [DataContract]
@@ -45,15 +45,24 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string PayloadBodyCompleto_rrpt { get; set; }
 
         /// <summary>
-        /// Equal hashes count as equal records; null is never equal. Any field added to the class
-        /// must also be hashed, or records differing in it compare equal.
+        /// Records are equal when every hashed field matches; null is never equal. Any field added
+        /// to the class must also be hashed and compared here, or records differing in it compare
+        /// equal.
         /// </summary>
         public bool Equals(IRegistroRecebiveisQuadraTorre other) {
             if (other is null) {
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Num_rrqt == other.Num_rrqt
+                && DataCad_rrqt == other.DataCad_rrqt
+                && UsrCad_rrqt == other.UsrCad_rrqt
+                && PayloadBody_rrqt == other.PayloadBody_rrqt
+                && PayloadResponse_rrqt == other.PayloadResponse_rrqt
+                && TipoOperacao_rrqt == other.TipoOperacao_rrqt
+                && NumQTEmpreendimento_rrqt == other.NumQTEmpreendimento_rrqt
+                && RefExtEmpreendimento_rrqt == other.RefExtEmpreendimento_rrqt
+                && PayloadBodyCompleto_rrpt == other.PayloadBodyCompleto_rrpt;
         }
 
         public override bool Equals(object obj) => (Equals(obj as IRegistroRecebiveisQuadraTorre));

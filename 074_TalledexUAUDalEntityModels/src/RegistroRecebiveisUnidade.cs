@@ -54,14 +54,24 @@ namespace Talledex.UAU.Dal.Entity.Models
             => Equals(obj as IRegistroRecebiveisUnidade);
 
         /// <summary>
-        /// Equality rests only on the hash of all fields below; null is never equal. A new field
-        /// left out of the hash would not affect equality.
+        /// Equality compares all the fields hashed below; null is never equal. A new field left out
+        /// of this comparison would not affect equality.
         /// </summary>
         public bool Equals(IRegistroRecebiveisUnidade other) {
             if (other is null) {
                 return false;
             }
-            return GetHashCode() == other.GetHashCode();
+            return Num_rru == other.Num_rru
+                && DataCad_rru == other.DataCad_rru
+                && UsrCad_rru == other.UsrCad_rru
+                && EmpresaUnid_rru == other.EmpresaUnid_rru
+                && NumProdUnid_rru == other.NumProdUnid_rru
+                && NumPerUnid_rru == other.NumPerUnid_rru
+                && PayloadBody_rru == other.PayloadBody_rru
+                && PayloadResponse_rru == other.PayloadResponse_rru
+                && TipoOperacao_rru == other.TipoOperacao_rru
+                && RefExtEmpreendimento_rru == other.RefExtEmpreendimento_rru
+                && PayloadBodyCompleto_rru == other.PayloadBodyCompleto_rru;
         }
 
         /// <summary>

@@ -49,13 +49,20 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality goes through GetHashCode, so any field added to the class must also be hashed
-        /// or it will be ignored in comparisons.
+        /// Equality compares the same fields that GetHashCode combines, so any field added to the
+        /// class must be added to both or it will be ignored in comparisons.
         /// </summary>
         public bool Equals(IRegistroRecebiveisVinculoContratoMutuario other)
         {
             if (other == null) { return false; }
-            return GetHashCode() == other.GetHashCode();
+            return CodPes_rrvcm == other.CodPes_rrvcm
+                && DataCad_rrvcm == other.DataCad_rrvcm
+                && Num_rrvcm == other.Num_rrvcm
+                && PayloadBody_rrvcm == other.PayloadBody_rrvcm
+                && PayloadResponse_rrvcm == other.PayloadResponse_rrvcm
+                && RefExtContrato_rrvcm == other.RefExtContrato_rrvcm
+                && RefExtEmpreendimento_rrvcm == other.RefExtEmpreendimento_rrvcm
+                && UserCad_rrvcm == other.UserCad_rrvcm;
         }
 
         /// <summary>

@@ -52,8 +52,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public override int GetHashCode()
         {
-            // All nine properties feed the hash. Adding a property without hashing it leaves it
-            // out of equality.
+            // All nine properties feed the hash and Equals. A new property must be added to both,
+            // or it is left out of equality.
             var hashCode = HashCode.Start;
             hashCode = hashCode.Hash(this.Id_rin);
             hashCode = hashCode.Hash(this.DescRegraInad_rin);
@@ -78,8 +78,16 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Equality is decided by comparing hash codes, so colliding hashes count as equal.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every property that GetHashCode combines.
+            return this.Id_rin == other.Id_rin
+                && this.DescRegraInad_rin == other.DescRegraInad_rin
+                && this.NumInt_rin == other.NumInt_rin
+                && this.UsrCad_rin == other.UsrCad_rin
+                && this.DtCad_rin == other.DtCad_rin
+                && this.UsrAlt_rin == other.UsrAlt_rin
+                && this.DtAlt_rin == other.DtAlt_rin
+                && this.Ativo_rin == other.Ativo_rin
+                && this.TipoRegra_rin == other.TipoRegra_rin;
         }
 
         /// <summary>

@@ -69,8 +69,14 @@ namespace Talledex.UAU.Dal.Entity.Models
             if (other == null)
                 return false;
 
-            // Compares only hash codes, so a collision makes two different configs equal.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every property that GetHashCode combines.
+            return this.Id_ric == other.Id_ric
+                && this.IdRin_ric == other.IdRin_ric
+                && this.JSON_ric == other.JSON_ric
+                && this.UsrCad_ric == other.UsrCad_ric
+                && this.DtCad_ric == other.DtCad_ric
+                && this.UsrAlt_ric == other.UsrAlt_ric
+                && this.DtAlt_ric == other.DtAlt_ric;
         }
 
         /// <summary>

@@ -8,7 +8,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// Payroll pay or deduction item read from the vwProvDesc view. Two instances count as equal
-    /// when their hash codes match, so every field below feeds both equality and hashing.
+    /// when all their fields match, so every field below feeds both equality and hashing.
     /// </summary>
     [DataContract]
     [Table("vwProvDesc")]
@@ -235,23 +235,91 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string Observacao_PD { get; set; }
 
         /// <summary>
-        /// Equality is decided by comparing hash codes, not fields. Two items with different values
-        /// whose hashes happen to collide are reported as equal. Any object that is not a Rubrica,
-        /// including null, is unequal.
+        /// Equality compares, field by field, every property hashed in GetHashCode. Any object that
+        /// is not a Rubrica, including null, is unequal.
         /// </summary>
         public override bool Equals(object obj)
         {
             var other = obj as Rubrica;
 
             return other != null &&
-                   other.GetHashCode() == GetHashCode();
+                   CodESocial_PD == other.CodESocial_PD &&
+                   CodProvDesc_PD == other.CodProvDesc_PD &&
+                   CodEmp_PDEmp == other.CodEmp_PDEmp &&
+                   NumCapRH_PDFunc == other.NumCapRH_PDFunc &&
+                   Descricao_PD == other.Descricao_PD &&
+                   Tipo_PD == other.Tipo_PD &&
+                   TipoCalculo_PD == other.TipoCalculo_PD &&
+                   QtdeValor_PD == other.QtdeValor_PD &&
+                   Porcentual_PD == other.Porcentual_PD &&
+                   BaseCalculo_PD == other.BaseCalculo_PD &&
+                   HoraExtraDSR_PD == other.HoraExtraDSR_PD &&
+                   PorcDSR_PD == other.PorcDSR_PD &&
+                   RAIS_PD == other.RAIS_PD &&
+                   CategDirf_PD == other.CategDirf_PD &&
+                   Rescisao_PD == other.Rescisao_PD &&
+                   Irrf_PD == other.Irrf_PD &&
+                   Inss_PD == other.Inss_PD &&
+                   Fgts_PD == other.Fgts_PD &&
+                   DecTerceiro_PD == other.DecTerceiro_PD &&
+                   Ferias_PD == other.Ferias_PD &&
+                   PensaoAl_PD == other.PensaoAl_PD &&
+                   ContSindical_PD == other.ContSindical_PD &&
+                   BaseAdtoQuinz_PD == other.BaseAdtoQuinz_PD &&
+                   AtInat_PD == other.AtInat_PD &&
+                   VerbaIrrf_PD == other.VerbaIrrf_PD &&
+                   VerbaDec_PD == other.VerbaDec_PD &&
+                   VerbaInss_PD == other.VerbaInss_PD &&
+                   Fixo_PD == other.Fixo_PD &&
+                   ValorLimite_PD == other.ValorLimite_PD &&
+                   ValorExterno_PD == other.ValorExterno_PD &&
+                   instituto_PD == other.instituto_PD &&
+                   UsrCad_PD == other.UsrCad_PD &&
+                   DataCad_PD == other.DataCad_PD &&
+                   CodEntidade_PD == other.CodEntidade_PD &&
+                   Cap_PD == other.Cap_PD &&
+                   IncImp_PD == other.IncImp_PD &&
+                   UsrAlt_PD == other.UsrAlt_PD &&
+                   DataAlt_PD == other.DataAlt_PD &&
+                   Retencao_PD == other.Retencao_PD &&
+                   CodTv_PD == other.CodTv_PD &&
+                   CodPesFav_PD == other.CodPesFav_PD &&
+                   ChequeNominal_PD == other.ChequeNominal_PD &&
+                   DiasTrab_PD == other.DiasTrab_PD &&
+                   CodEventoRes_PD == other.CodEventoRes_PD &&
+                   CodEventoPonto_PD == other.CodEventoPonto_PD &&
+                   Anexos_PD == other.Anexos_PD &&
+                   Salario_PD == other.Salario_PD &&
+                   Natureza_PD == other.Natureza_PD &&
+                   NumProcINSS_PD == other.NumProcINSS_PD &&
+                   NumProcINSS == other.NumProcINSS &&
+                   NumProcIRRF_PD == other.NumProcIRRF_PD &&
+                   NumProcIRRF == other.NumProcIRRF &&
+                   NumProcFGTS_PD == other.NumProcFGTS_PD &&
+                   NumProcFGTS == other.NumProcFGTS &&
+                   VerbaIrrfPlr_PD == other.VerbaIrrfPlr_PD &&
+                   DiasHoras_PD == other.DiasHoras_PD &&
+                   CodDep_Dep == other.CodDep_Dep &&
+                   DescrDep_Dep == other.DescrDep_Dep &&
+                   DiasTrabDescFolha_PD == other.DiasTrabDescFolha_PD &&
+                   DiasTrabDescAdiant_PD == other.DiasTrabDescAdiant_PD &&
+                   DiasTrabDescRescisao_PD == other.DiasTrabDescRescisao_PD &&
+                   CapEstorno_PD == other.CapEstorno_PD &&
+                   CodIncINSS_PD == other.CodIncINSS_PD &&
+                   CodIncIRRF_PD == other.CodIncIRRF_PD &&
+                   CodIncFGTS_PD == other.CodIncFGTS_PD &&
+                   ExtensaoDecisao_PD == other.ExtensaoDecisao_PD &&
+                   InicioValidade_PD == other.InicioValidade_PD &&
+                   TerminoValidade_PD == other.TerminoValidade_PD &&
+                   Observacao_PD == other.Observacao_PD;
         }
 
         /// <summary>
         /// Every mapped property is folded in, in declaration order, through HashCode.Hash. A
-        /// property added to the class must also be added here, or two items differing only in that
-        /// property will compare equal. Because Equals relies on this value, changing any field of
-        /// an instance held in a hash set or dictionary makes it unreachable there.
+        /// property added to the class must also be added here and in Equals, or two items differing
+        /// only in that property will compare equal. Because this value moves with the data,
+        /// changing any field of an instance held in a hash set or dictionary makes it unreachable
+        /// there.
         /// </summary>
         public override int GetHashCode()
         {

@@ -72,10 +72,10 @@ namespace Talledex.UAU.Dal.Entity.Models
         public byte NovoIdContrato_spc { get; set; }
 
         /// <summary>
-        /// Equality is hash equality over all listing fields, so any two listings whose hashes
-        /// collide are equal. Only this typed overload exists; Equals(object) is not overridden and
-        /// still compares references, which means hash-based collections using the default comparer
-        /// never match two distinct instances.
+        /// Equality compares all the listing fields that GetHashCode combines, so two listings are
+        /// equal only when every field matches. Only this typed overload exists; Equals(object) is
+        /// not overridden and still compares references, which means hash-based collections using
+        /// the default comparer never match two distinct instances.
         /// </summary>
         public bool Equals(ISPCSerasa other)
         {
@@ -84,7 +84,23 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Num_spc == other.Num_spc
+                && Empresa_spc == other.Empresa_spc
+                && Obra_spc == other.Obra_spc
+                && NumVen_spc == other.NumVen_spc
+                && TipoPar_spc == other.TipoPar_spc
+                && NumParc_spc == other.NumParc_spc
+                && NumParcGer_spc == other.NumParcGer_spc
+                && ValParc_spc == other.ValParc_spc
+                && UsrCad_spc == other.UsrCad_spc
+                && CodPes_spc == other.CodPes_spc
+                && DataCad_spc == other.DataCad_spc
+                && Status_spc == other.Status_spc
+                && UsrBaixa_spc == other.UsrBaixa_spc
+                && DataBaixa_spc == other.DataBaixa_spc
+                && DataVenc_spc == other.DataVenc_spc
+                && EnviadoPara_spc == other.EnviadoPara_spc
+                && NovoIdContrato_spc == other.NovoIdContrato_spc;
         }
 
         /// <summary>

@@ -33,8 +33,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string UsrCad_stc { get; set; }
 
         /// <summary>
-        /// Compares by hash, so only Codigo_stc and Desc_stc matter, and a hash collision counts as
-        /// equal.
+        /// Compares the hashed fields only, so just Codigo_stc and Desc_stc matter.
         /// </summary>
         public bool Equals(IStatusCobranca other)
         {
@@ -43,7 +42,8 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return Codigo_stc == other.Codigo_stc
+                && Desc_stc == other.Desc_stc;
         }
 
         public override int GetHashCode()

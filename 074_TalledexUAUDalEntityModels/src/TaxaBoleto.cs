@@ -58,8 +58,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public short Anexos_Txb { get; set; }
 
         /// <summary>
-        /// Hashes all fields, including the nullable ones. Equals depends on this value, so any
-        /// field left out here is also ignored by equality.
+        /// Hashes all fields, including the nullable ones. Equals compares the same fields, so a
+        /// field added here must be added there too.
         /// </summary>
         public override int GetHashCode()
         {
@@ -90,9 +90,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Compares hash codes only, so distinct fees that collide are treated as equal. A
-        /// different ITaxaBoleto implementation has its own GetHashCode, so the result may differ
-        /// depending on which side of the comparison it is on.
+        /// Compares every field that GetHashCode combines, so distinct fees are never treated as
+        /// equal through a hash collision.
         /// </summary>
         public bool Equals(ITaxaBoleto other)
         {
@@ -101,7 +100,19 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return this.GetHashCode() == other.GetHashCode();
+            return NumTaxa_Txb == other.NumTaxa_Txb
+                && Empresa_Txb == other.Empresa_Txb
+                && ObraVen_Txb == other.ObraVen_Txb
+                && NumVen_Txb == other.NumVen_Txb
+                && Banco_Txb == other.Banco_Txb
+                && TipoPrc_Txb == other.TipoPrc_Txb
+                && ValTaxa_Txb == other.ValTaxa_Txb
+                && UsrCad_Txb == other.UsrCad_Txb
+                && NumParcGerPrc_Txb == other.NumParcGerPrc_Txb
+                && NumParcPrc_Txb == other.NumParcPrc_Txb
+                && SeuNum_Txb == other.SeuNum_Txb
+                && DataCad_Txb == other.DataCad_Txb
+                && Anexos_Txb == other.Anexos_Txb;
         }
     }
 }

@@ -47,8 +47,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public Boolean AtInat_tpe { get; set; }
 
         /// <summary>
-        /// Folds all five columns, in declaration order, into one value. Equals relies on this
-        /// value, so adding a column here also changes which records count as equal.
+        /// Folds all five columns, in declaration order, into one value. Equals compares the same
+        /// columns, so a column added here must be added there too.
         /// </summary>
         public override int GetHashCode()
         {
@@ -72,13 +72,15 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public bool Equals(ITipoPagamentoEletronico other)
         {
-            // A null argument is never equal. The check comes first so GetHashCode is not called
-            // on null.
+            // A null argument is never equal. The check comes first so no member is read from
+            // null.
             if (other == null) return false;
-            // Two records are equal when their field hashes match. The other side's own
-            // GetHashCode is used, so another implementation of the interface must hash the same
-            // fields in the same order to compare equal.
-            return this.GetHashCode() == other.GetHashCode();
+            // Two records are equal when all five hashed columns match.
+            return this.Num_tpe == other.Num_tpe
+                && this.NumBanco_tpe == other.NumBanco_tpe
+                && this.CodTipo_tpe == other.CodTipo_tpe
+                && this.DescricaoTipo_tpe == other.DescricaoTipo_tpe
+                && this.AtInat_tpe == other.AtInat_tpe;
         }
 
     }

@@ -433,19 +433,85 @@ namespace Talledex.UAU.Dal.Entity.Models
         public Boolean? UnidadeVendidaDacao_unid { get; set; }
 
         /// <summary>
-        /// Equality compares hashes of every mapped field, not just the three key columns. Two
-        /// loads of the same unit therefore differ once any attribute, the price or DataCad_unid
-        /// has changed.
+        /// Equality compares every mapped field, not just the three key columns. Two loads of the
+        /// same unit therefore differ once any attribute, the price or DataCad_unid has changed.
         /// </summary>
         public Boolean Equals(IUnidadePer other)
         {
             // A null argument, or an object of the wrong type passed through the object overload,
-            // returns false before any hashing takes place.
+            // returns false before any field is compared.
             if (other == null) return false;
 
-            // Calls the other record's GetHashCode, so a different IUnidadePer implementation is
-            // equal only if it hashes the same fields in the same order.
-            return this.GetHashCode() == other.GetHashCode();
+            // Compares the same fields, in the same order, that GetHashCode combines.
+            return this.Empresa_unid == other.Empresa_unid
+                && this.Prod_unid == other.Prod_unid
+                && this.NumPer_unid == other.NumPer_unid
+                && this.Obra_unid == other.Obra_unid
+                && this.Qtde_unid == other.Qtde_unid
+                && this.Vendido_unid == other.Vendido_unid
+                && this.Codigo_Unid == other.Codigo_Unid
+                && this.PorcentPr_Unid == other.PorcentPr_Unid
+                && this.C1_unid == other.C1_unid
+                && this.C2_unid == other.C2_unid
+                && this.C3_unid == other.C3_unid
+                && this.C4_unid == other.C4_unid
+                && this.C5_unid == other.C5_unid
+                && this.C6_unid == other.C6_unid
+                && this.C7_unid == other.C7_unid
+                && this.C8_unid == other.C8_unid
+                && this.C9_unid == other.C9_unid
+                && this.C10_unid == other.C10_unid
+                && this.C11_unid == other.C11_unid
+                && this.C12_unid == other.C12_unid
+                && this.C13_unid == other.C13_unid
+                && this.C14_unid == other.C14_unid
+                && this.C15_unid == other.C15_unid
+                && this.C16_unid == other.C16_unid
+                && this.C17_unid == other.C17_unid
+                && this.C18_unid == other.C18_unid
+                && this.C19_unid == other.C19_unid
+                && this.C20_unid == other.C20_unid
+                && this.C21_unid == other.C21_unid
+                && this.C22_unid == other.C22_unid
+                && this.C23_unid == other.C23_unid
+                && this.C24_unid == other.C24_unid
+                && this.C25_unid == other.C25_unid
+                && this.C26_unid == other.C26_unid
+                && this.C27_unid == other.C27_unid
+                && this.C28_unid == other.C28_unid
+                && this.C29_unid == other.C29_unid
+                && this.C30_unid == other.C30_unid
+                && this.C31_unid == other.C31_unid
+                && this.C32_unid == other.C32_unid
+                && this.C33_unid == other.C33_unid
+                && this.C34_unid == other.C34_unid
+                && this.C35_unid == other.C35_unid
+                && this.C36_unid == other.C36_unid
+                && this.C37_unid == other.C37_unid
+                && this.C38_unid == other.C38_unid
+                && this.C39_unid == other.C39_unid
+                && this.C40_unid == other.C40_unid
+                && this.C41_unid == other.C41_unid
+                && this.C42_unid == other.C42_unid
+                && this.C43_unid == other.C43_unid
+                && this.C44_unid == other.C44_unid
+                && this.C45_unid == other.C45_unid
+                && this.anexos_unid == other.anexos_unid
+                && this.Identificador_unid == other.Identificador_unid
+                && this.UsrCad_unid == other.UsrCad_unid
+                && this.DataCad_unid == other.DataCad_unid
+                && this.ValPreco_unid == other.ValPreco_unid
+                && this.FracaoIdeal_unid == other.FracaoIdeal_unid
+                && this.NumObe_unid == other.NumObe_unid
+                && this.ObjEspelhoTop_unid == other.ObjEspelhoTop_unid
+                && this.ObjEspelhoLeft_unid == other.ObjEspelhoLeft_unid
+                && this.PorcentComissao_unid == other.PorcentComissao_unid
+                && this.CodTipProd_unid == other.CodTipProd_unid
+                && this.NumCategStatus_unid == other.NumCategStatus_unid
+                && this.FracaoIdealDecimal_unid == other.FracaoIdealDecimal_unid
+                && this.DataEntregaChaves_unid == other.DataEntregaChaves_unid
+                && this.DataReconhecimentoReceitaMapa_unid == other.DataReconhecimentoReceitaMapa_unid
+                && this.UnidadeVendidaDacao_unid == other.UnidadeVendidaDacao_unid;
         }
 
         /// <summary>
@@ -459,7 +525,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// Hashes every mapped property, one after another, in declaration order. A new column
-        /// added to the class must also be added here, or edits to it will not affect equality.
+        /// added to the class must also be added here and to Equals, or edits to it will not affect
+        /// equality.
         /// </summary>
         public override int GetHashCode()
         {
@@ -547,8 +614,6 @@ namespace Talledex.UAU.Dal.Entity.Models
             // The nullable flag is hashed last. Any new field should be appended after it to keep
             // the existing order.
             hash = hash.Hash(this.UnidadeVendidaDacao_unid);
-            // The same value serves as the dictionary hash and as the equality test used by both
-            // Equals overloads.
             return hash;
         }
     }

@@ -100,9 +100,30 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public bool Equals(IUsuarios other)
         {
-            // A null argument returns false before the other side's hash is computed.
+            // A null argument returns false; otherwise every hashed column is compared.
             if (other == null) return false;
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Login_usr == other.Login_usr
+                && this.Nome_usr == other.Nome_usr
+                && this.Senha_usr == other.Senha_usr
+                && this.Status_usr == other.Status_usr
+                && this.Grupo_usr == other.Grupo_usr
+                && this.CodCompradorNet_usr == other.CodCompradorNet_usr
+                && this.CodTelefoneNet_usr == other.CodTelefoneNet_usr
+                && this.CodLoginExpNet_usr == other.CodLoginExpNet_usr
+                && this.Anexos_usr == other.Anexos_usr
+                && this.Email_usr == other.Email_usr
+                && this.CodPes_usr == other.CodPes_usr
+                && this.RepresentaGrupo_usr == other.RepresentaGrupo_usr
+                && this.LoginSiteuau_usr == other.LoginSiteuau_usr
+                && this.SenhaSiteuau_usr == other.SenhaSiteuau_usr
+                && this.DataCad_usr == other.DataCad_usr
+                && this.DataAlt_usr == other.DataAlt_usr
+                && this.UsrCad_Usr == other.UsrCad_Usr
+                && this.UsrAlt_Usr == other.UsrAlt_Usr
+                && this.UsarSeguranca_Usr == other.UsarSeguranca_Usr
+                && this.RepresentaDepartamento_usr == other.RepresentaDepartamento_usr
+                && this.DataloginUau_usr == other.DataloginUau_usr
+                && this.UsuarioAD_usr == other.UsuarioAD_usr;
         }
 
         /// <summary>

@@ -62,8 +62,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         #endregion
 
         /// <summary>
-        /// Equality is decided by hash alone: two records whose field hashes collide compare equal
-        /// even when fields differ, and any field left out of GetHashCode is ignored by equality.
+        /// Equality compares every field that GetHashCode combines, so two records are equal only
+        /// when all of those fields match.
         /// </summary>
         public bool Equals(IVendRecLogParc other)
         {
@@ -72,10 +72,28 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            // Compares against the other object's own GetHashCode, so an IVendRecLogParc from
-            // another class is equal only if it hashes the same fields in the same order with the
-            // same helper.
-            return GetHashCode() == other.GetHashCode();
+            return Empresa_vrl == other.Empresa_vrl
+                && NumVen_Vrl == other.NumVen_Vrl
+                && Obra_Vrl == other.Obra_Vrl
+                && NumParam_Vrl == other.NumParam_Vrl
+                && Tipo_Vrl == other.Tipo_Vrl
+                && NumParc_Vrl == other.NumParc_Vrl
+                && Valor_Vrl == other.Valor_Vrl
+                && Juros_Vrl == other.Juros_Vrl
+                && Como_Vrl == other.Como_Vrl
+                && IdxReaj_Vrl == other.IdxReaj_Vrl
+                && Amort_Vrl == other.Amort_Vrl
+                && BeginEnd_Vrl == other.BeginEnd_Vrl
+                && DtParc_Vrl == other.DtParc_Vrl
+                && DtJuros_Vrl == other.DtJuros_Vrl
+                && DtReaj_Vrl == other.DtReaj_Vrl
+                && DtJurosComJuros_Vrl == other.DtJurosComJuros_Vrl
+                && DataSegJuros_vrl == other.DataSegJuros_vrl
+                && PorcSegJuros_vrl == other.PorcSegJuros_vrl
+                && CarenciaAtraso_vrl == other.CarenciaAtraso_vrl
+                && CarenciaAtrasoCorrecao_vrl == other.CarenciaAtrasoCorrecao_vrl
+                && CobrarJurosProRata_vrl == other.CobrarJurosProRata_vrl
+                && CobrarJurosProRataPrimeiroMes_vrl == other.CobrarJurosProRataPrimeiroMes_vrl;
         }
 
         /// <summary>
@@ -85,9 +103,9 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendRecLogParc);
 
         /// <summary>
-        /// Hashes every property in declaration order; a new property must be added here too or
-        /// equality will ignore it. The hash changes whenever a field changes, so an instance must
-        /// not be mutated while it sits in a hash set or dictionary.
+        /// Hashes every property in declaration order; a new property must be added here and to
+        /// Equals too, or equality will ignore it. The hash changes whenever a field changes, so an
+        /// instance must not be mutated while it sits in a hash set or dictionary.
         /// </summary>
         public override int GetHashCode() => HashCode.Start
             .Hash(Empresa_vrl)

@@ -157,8 +157,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string StatusEnvioParcelaFidc_vcr { get; set; }
 
         /// <summary>
-        /// Hashes only the six identity fields. Changing this set changes Equals as well, since
-        /// Equals compares hash codes.
+        /// Hashes only the six identity fields. Equals compares the same six fields, so a change to
+        /// this set must be made there too.
         /// </summary>
         public override int GetHashCode()
         {
@@ -181,16 +181,20 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality is decided by hash codes alone, so two distinct identities that collide on the
-        /// hash are treated as equal. It also relies on other's own GetHashCode, which may hash
-        /// different fields if other is another implementation.
+        /// Equality compares the six identity fields that GetHashCode combines, so two distinct
+        /// identities are never treated as equal through a hash collision.
         /// </summary>
         public bool Equals(IVendaCarteiraReceberRecebida other)
         {
             if (other == null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Empresa_vcr == other.Empresa_vcr
+                && Obra_vcr == other.Obra_vcr
+                && NumVend_vcr == other.NumVend_vcr
+                && NumParc_vcr == other.NumParc_vcr
+                && NumParcGer_vcr == other.NumParcGer_vcr
+                && Tipo_vcr == other.Tipo_vcr;
         }
 
         /// <summary>
@@ -302,15 +306,19 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// Equality is decided by hash codes alone, so a hash collision between different rows
-        /// counts as equal.
+        /// Equality compares the five hashed fields, so different rows never count as equal
+        /// through a hash collision.
         /// </summary>
         public bool Equals(IVendaCarteiraVenda other)
         {
             if (other == null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Id_vcv == other.Id_vcv
+                && IdVc_vcv == other.IdVc_vcv
+                && Empresa_vcv == other.Empresa_vcv
+                && Obra_vcv == other.Obra_vcv
+                && NumVend_vcv == other.NumVend_vcv;
         }
 
         Type IDataBase.GetType()

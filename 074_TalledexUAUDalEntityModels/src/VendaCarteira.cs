@@ -81,9 +81,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         #endregion
         /// <summary>
-        /// Produto_vc is hashed out of declaration order. The order affects only the hash value,
-        /// but a class implementing IVendaCarteiraParcela-style equality against this one must hash
-        /// in this exact order to compare equal.
+        /// Produto_vc is hashed out of declaration order. The order affects only the hash value;
+        /// Equals compares the same fields one by one.
         /// </summary>
         public override int GetHashCode() => HashCode.Start
             .Hash(Id_vc)
@@ -127,9 +126,36 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            // Equality holds exactly when the hashes match, so hash collisions count as equal and
-            // mutating any field changes the result.
-            return GetHashCode() == other.GetHashCode();
+            // Equality compares every field that GetHashCode combines, so mutating any field
+            // changes the result.
+            return Id_vc == other.Id_vc
+                && Anexos_vc == other.Anexos_vc
+                && StatusContrato_vc == other.StatusContrato_vc
+                && NumeroContrato_vc == other.NumeroContrato_vc
+                && Descricao_vc == other.Descricao_vc
+                && Empresa_vc == other.Empresa_vc
+                && DataContrato_vc == other.DataContrato_vc
+                && CompradorCarteira_vc == other.CompradorCarteira_vc
+                && RiscoContrato_vc == other.RiscoContrato_vc
+                && NumMven_vc == other.NumMven_vc
+                && DataVenda_vc == other.DataVenda_vc
+                && ObraVenda_vc == other.ObraVenda_vc
+                && Produto_vc == other.Produto_vc
+                && SomarDespesaVenda_vc == other.SomarDespesaVenda_vc
+                && ConsiderarReceitaFinanceira_vc == other.ConsiderarReceitaFinanceira_vc
+                && GerarVendaAntecipacao_vc == other.GerarVendaAntecipacao_vc
+                && UsrCad_vc == other.UsrCad_vc
+                && DataCad_vc == other.DataCad_vc
+                && UsrAprov_vc == other.UsrAprov_vc
+                && DataAprov_vc == other.DataAprov_vc
+                && UsrDesaprov_vc == other.UsrDesaprov_vc
+                && DataDesaprov_vc == other.DataDesaprov_vc
+                && IdHistorico_vc == other.IdHistorico_vc
+                && DtInicioVencimento_vc == other.DtInicioVencimento_vc
+                && DtFinalVencimento_vc == other.DtFinalVencimento_vc
+                && Valor_vc == other.Valor_vc
+                && PermitirReneg_vc == other.PermitirReneg_vc
+                && IdCrgc_vc == other.IdCrgc_vc;
         }
     }
 }

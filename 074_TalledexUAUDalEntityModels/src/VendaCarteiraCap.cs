@@ -55,8 +55,12 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            // Equality is decided by the hash alone, and a collision counts as equal.
-            return GetHashCode() == other.GetHashCode();
+            // Equality compares the same five fields that GetHashCode combines.
+            return Id_vcc == other.Id_vcc
+                && Idvc_vcc == other.Idvc_vcc
+                && Cap_vcc == other.Cap_vcc
+                && UsrCad_vcc == other.UsrCad_vcc
+                && DataCad_vcc == other.DataCad_vcc;
         }
     }
 }

@@ -8,8 +8,8 @@ namespace Talledex.UAU.Dal.Entity.Models
 {
     /// <summary>
     /// Maps to the VendaCarteiraEvento table and serializes under the DataMember names below. Two
-    /// instances are equal when the hash of all ten fields matches, so editing any field changes
-    /// the instance's identity.
+    /// instances are equal when all ten fields match, so editing any field changes the instance's
+    /// identity.
     /// </summary>
     [Table("VendaCarteiraEvento")]
     [DataContract]
@@ -50,8 +50,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public string StatusProcessamento_vce { get; set; }
 
         /// <summary>
-        /// Every property is hashed in a fixed order. A new property left out of this list is
-        /// ignored by Equals, and reordering the calls changes every hash value.
+        /// Every property is hashed in a fixed order. A new property must be added to this list
+        /// and to Equals, and reordering the calls changes every hash value.
         /// </summary>
         public override int GetHashCode()
         {
@@ -83,9 +83,17 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
             
-            // Equality compares only hash values. Two records whose fields differ but hash alike
-            // are reported equal. The cast requires the other object to also implement IDataBase.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every field that GetHashCode combines.
+            return Id_vce == other.Id_vce
+                && Idvc_vce == other.Idvc_vce
+                && ArquivoRemessa_vce == other.ArquivoRemessa_vce
+                && ArquivoRetorno_vce == other.ArquivoRetorno_vce
+                && DataGeracao_vce == other.DataGeracao_vce
+                && DataRetorno_vce == other.DataRetorno_vce
+                && StatusProcessamento_vce == other.StatusProcessamento_vce
+                && TipoRegistro_vce == other.TipoRegistro_vce
+                && UsuarioGeracao_vce == other.UsuarioGeracao_vce
+                && UsuarioProcessamentoRetorno_vce == other.UsuarioProcessamentoRetorno_vce;
         }
     }
 }

@@ -38,8 +38,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public System.Double PercentualJuros_vcf { get; set; }
 
         /// <summary>
-        /// Hashes all sixteen columns in declaration order, starting with the key. Equals depends
-        /// entirely on this value.
+        /// Hashes all sixteen columns in declaration order, starting with the key. Equals compares
+        /// the same sixteen columns.
         /// </summary>
         public override int GetHashCode()
         {
@@ -74,11 +74,26 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
         public bool Equals(IVendaCarteiraFIDC other)
         {
-            // Null is rejected before the other record's GetHashCode is called. Two records are
-            // equal when their field hashes match.
+            // Null is rejected first. Two records are equal when all sixteen hashed columns
+            // match; the Double columns are compared with Equals, as the hash treats them.
             if (other == null) return false;
 
-            return this.GetHashCode() == other.GetHashCode();
+            return this.Id_vcf == other.Id_vcf
+                && this.Idvc_vcf == other.Idvc_vcf
+                && this.CodOriginador_vcf == other.CodOriginador_vcf
+                && this.DescOriginador_vcf == other.DescOriginador_vcf
+                && this.InstCustodiante_vcf == other.InstCustodiante_vcf
+                && this.NomeCustodiante_vcf == other.NomeCustodiante_vcf
+                && this.TaxaSpread_vcf.Equals(other.TaxaSpread_vcf)
+                && this.CaracteristicasEsp_vcf == other.CaracteristicasEsp_vcf
+                && this.ModalidadeOp_vcf == other.ModalidadeOp_vcf
+                && this.ModalidadeOpSub_vcf == other.ModalidadeOpSub_vcf
+                && this.NaturezaOp_vcf == other.NaturezaOp_vcf
+                && this.OrigemRecurso_vcf == other.OrigemRecurso_vcf
+                && this.OrigemRecursoSub_vcf == other.OrigemRecursoSub_vcf
+                && this.ClasseRisco_vcf == other.ClasseRisco_vcf
+                && this.TipoJuros_vcf == other.TipoJuros_vcf
+                && this.PercentualJuros_vcf.Equals(other.PercentualJuros_vcf);
         }
     }
 }

@@ -34,7 +34,7 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// The fields are hashed in declaration order. Any property added to the class must also be
-        /// added here and in Clone, or copies and comparisons will ignore it.
+        /// added here, in Equals and in Clone, or copies and comparisons will ignore it.
         /// </summary>
         public override int GetHashCode()
         {
@@ -58,9 +58,13 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            // Equal hashes are treated as equal records, so a collision makes two different rows
-            // compare equal.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Compares every field that GetHashCode combines.
+            return Empresa_vcie == other.Empresa_vcie
+                && Obra_vcie == other.Obra_vcie
+                && NumVend_vcie == other.NumVend_vcie
+                && NumParc_vcie == other.NumParc_vcie
+                && NumParcGer_vcie == other.NumParcGer_vcie
+                && Tipo_vcie == other.Tipo_vcie;
         }
 
         /// <summary>

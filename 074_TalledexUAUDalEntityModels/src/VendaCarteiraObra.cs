@@ -59,8 +59,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendaCarteiraObra);
 
         /// <summary>
-        /// Equality means equal hashes only; any field left out of GetHashCode is ignored and a
-        /// collision counts as equal.
+        /// Equality compares the same fields that GetHashCode combines; a field added to one must
+        /// be added to the other.
         /// </summary>
         public bool Equals(IVendaCarteiraObra other)
         {
@@ -69,7 +69,13 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Id_vco == other.Id_vco
+                && Idvc_vco == other.Idvc_vco
+                && Empresa_vco == other.Empresa_vco
+                && Obra_vco == other.Obra_vco
+                && PadraoCobranca_vco == other.PadraoCobranca_vco
+                && UsrCad_vco == other.UsrCad_vco
+                && DataCad_vco == other.DataCad_vco;
         }
     }
 }

@@ -51,8 +51,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendaCarteiraParcela);
 
         /// <summary>
-        /// Equality is hash equality, so a collision counts as equal and a null argument returns
-        /// false.
+        /// Equality compares the five hashed fields, and a null argument returns false.
         /// </summary>
         public bool Equals(IVendaCarteiraParcela other)
         {
@@ -61,7 +60,11 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Id_vcp == other.Id_vcp
+                && idvc_vcp == other.idvc_vcp
+                && Parcela_vcp == other.Parcela_vcp
+                && UsrCad_vcp == other.UsrCad_vcp
+                && DataCad_vcp == other.DataCad_vcp;
         }
     }
 }

@@ -75,8 +75,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         #endregion
 
         /// <summary>
-        /// Every property is hashed in declaration order; a new column must be added here or
-        /// equality will skip it.
+        /// Every property is hashed in declaration order; a new column must be added here and to
+        /// Equals or equality will skip it.
         /// </summary>
         public override int GetHashCode() => HashCode.Start
             .Hash(Id_vcproc)
@@ -102,8 +102,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendaCarteiraProcPag);
 
         /// <summary>
-        /// Null or a non-IVendaCarteiraProcPag argument compares false; otherwise only the hashes
-        /// are compared, so a collision counts as equal.
+        /// Null or a non-IVendaCarteiraProcPag argument compares false; otherwise every hashed
+        /// field is compared.
         /// </summary>
         public bool Equals(IVendaCarteiraProcPag other)
         {
@@ -112,7 +112,23 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == other.GetHashCode();
+            return Id_vcproc == other.Id_vcproc
+                && Empresa_vcproc == other.Empresa_vcproc
+                && Obra_vcproc == other.Obra_vcproc
+                && NumProc_vcproc == other.NumProc_vcproc
+                && Idvc_vcproc == other.Idvc_vcproc
+                && InsumoPlanejado_vcproc == other.InsumoPlanejado_vcproc
+                && ItemProcesso_vcproc == other.ItemProcesso_vcproc
+                && CodForn_vcproc == other.CodForn_vcproc
+                && Valor_vcproc == other.Valor_vcproc
+                && DataProcPag_vcproc == other.DataProcPag_vcproc
+                && Produto_vcproc == other.Produto_vcproc
+                && Contrato_vcproc == other.Contrato_vcproc
+                && Item_vcproc == other.Item_vcproc
+                && Comp_vcproc == other.Comp_vcproc
+                && Descricao_vcproc == other.Descricao_vcproc
+                && UsrCad_vcproc == other.UsrCad_vcproc
+                && DataCad_vcproc == other.DataCad_vcproc;
         }
     }
 }

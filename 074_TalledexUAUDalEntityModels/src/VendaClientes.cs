@@ -58,14 +58,20 @@ namespace Talledex.UAU.Dal.Entity.Models
             => Equals(obj as IVendaClientes);
 
         /// <summary>
-        /// Compares by hash of the key and every other field, so a change in type, share or billing
+        /// Compares the key and every other hashed field, so a change in type, share or billing
         /// flag makes two rows unequal.
         /// </summary>
         public bool Equals(IVendaClientes other) {
             if (other is null) {
                 return false;
             }
-            return GetHashCode() == other.GetHashCode();
+            return Empresa_cven == other.Empresa_cven
+                && Num_CVen == other.Num_CVen
+                && Obra_CVen == other.Obra_CVen
+                && Cliente_CVen == other.Cliente_CVen
+                && Tipo_Cven == other.Tipo_Cven
+                && PorcTitular_Cven == other.PorcTitular_Cven
+                && EmiteBoleto_CVen == other.EmiteBoleto_CVen;
         }
         Type IDataBase.GetType()
         => GetType();

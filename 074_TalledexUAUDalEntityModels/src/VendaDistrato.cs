@@ -94,8 +94,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public byte TipoAditivo_vdd { get; set; }
 
         /// <summary>
-        /// Null returns false rather than throwing. Any non-null value is cast to IDataBase, so an
-        /// IVendaDistrato that lacks that interface throws InvalidCastException.
+        /// Null returns false rather than throwing. Otherwise every property hashed in GetHashCode
+        /// is compared; the doubles use Equals, matching how they are hashed.
         /// </summary>
         public bool Equals(IVendaDistrato other)
         {
@@ -104,7 +104,47 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Empresa_vdd == other.Empresa_vdd
+                && Obra_vdd == other.Obra_vdd
+                && NumVend_vdd == other.NumVend_vdd
+                && NumVhist_vdd == other.NumVhist_vdd
+                && DataCalculo_vdd == other.DataCalculo_vdd
+                && DataCad_vdd == other.DataCad_vdd
+                && UsrCad_vdd == other.UsrCad_vdd
+                && DataAprov_vdd == other.DataAprov_vdd
+                && UsrAprov_vdd == other.UsrAprov_vdd
+                && StatusAprov_vdd == other.StatusAprov_vdd
+                && EmpresaProc_vdd == other.EmpresaProc_vdd
+                && ObraProc_vdd == other.ObraProc_vdd
+                && NumProc_vdd == other.NumProc_vdd
+                && CorrigirProd_vdd == other.CorrigirProd_vdd
+                && ComPlanoIdxProd_vdd == other.ComPlanoIdxProd_vdd
+                && CodIdxProd_vdd == other.CodIdxProd_vdd
+                && GrupoIdxProd_vdd == other.GrupoIdxProd_vdd
+                && CorrigirParc_vdd == other.CorrigirParc_vdd
+                && ComPlanoIdxParc_vdd == other.ComPlanoIdxParc_vdd
+                && CodIdxParc_vdd == other.CodIdxParc_vdd
+                && CorrigirCustaSeg_vdd == other.CorrigirCustaSeg_vdd
+                && DevPorcMin_vdd == other.DevPorcMin_vdd
+                && PorcMinRec_vdd.Equals(other.PorcMinRec_vdd)
+                && AbaterCustaSeg_vdd == other.AbaterCustaSeg_vdd
+                && AbaterDesc_vdd == other.AbaterDesc_vdd
+                && NumParcDev_vdd == other.NumParcDev_vdd
+                && ValTotDistrato_vdd.Equals(other.ValTotDistrato_vdd)
+                && ValCessao_vdd.Equals(other.ValCessao_vdd)
+                && Anexos_vdd == other.Anexos_vdd
+                && DataVenc_vdd == other.DataVenc_vdd
+                && FrequenciaDia_vdd == other.FrequenciaDia_vdd
+                && GerarProcPgto_vdd == other.GerarProcPgto_vdd
+                && TipoDistrato_vdd == other.TipoDistrato_vdd
+                && DataAssinatura_vdd == other.DataAssinatura_vdd
+                && CategDistrato_vdd == other.CategDistrato_vdd
+                && PermitirGerarProcDistNaoAprov_vdd == other.PermitirGerarProcDistNaoAprov_vdd
+                && EmpresaBanco_vdd == other.EmpresaBanco_vdd
+                && NumeroBanco_vdd == other.NumeroBanco_vdd
+                && ContaBanco_vdd == other.ContaBanco_vdd
+                && Num_vdd == other.Num_vdd
+                && TipoAditivo_vdd == other.TipoAditivo_vdd;
         }
 
         /// <summary>
@@ -113,9 +153,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendaDistrato);
 
         /// <summary>
-        /// All forty-one properties take part, including dates and doubles. Two records that differ
-        /// only in a timestamp tick, or in a double's last bit, hash differently and so are not
-        /// equal.
+        /// All forty-one properties take part, here and in Equals, including dates and doubles. Two
+        /// records that differ only in a timestamp tick, or in a double's last bit, are not equal.
         /// </summary>
         public override int GetHashCode()
         {
@@ -150,8 +189,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(NumParcDev_vdd);
             hashCode = hashCode.Hash(ValTotDistrato_vdd);
             hashCode = hashCode.Hash(ValCessao_vdd);
-            // Nullable members are hashed directly. A null and a set value must hash differently
-            // for equality to tell them apart.
+            // Nullable members are hashed directly. Equals compares them with ==, so a null never
+            // equals a set value.
             hashCode = hashCode.Hash(Anexos_vdd);
             hashCode = hashCode.Hash(DataVenc_vdd);
             hashCode = hashCode.Hash(FrequenciaDia_vdd);
@@ -164,7 +203,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(NumeroBanco_vdd);
             hashCode = hashCode.Hash(ContaBanco_vdd);
             hashCode = hashCode.Hash(Num_vdd);
-            // Add new properties before this return, or they will be left out of equality.
+            // Add new properties before this return and to Equals, or they will be left out of
+            // equality.
             hashCode = hashCode.Hash(TipoAditivo_vdd);
 
             return hashCode;

@@ -63,7 +63,15 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Empresa_vimp == other.Empresa_vimp
+                && Obra_vimp == other.Obra_vimp
+                && NumVend_vimp == other.NumVend_vimp
+                && CodDescCon_vimp == other.CodDescCon_vimp
+                && CAP_vimp == other.CAP_vimp
+                && ValBase_vimp == other.ValBase_vimp
+                && PorcImposto_vimp == other.PorcImposto_vimp
+                && ValImposto_vimp == other.ValImposto_vimp
+                && HistLanc_vimp == other.HistLanc_vimp;
         }
 
         /// <summary>

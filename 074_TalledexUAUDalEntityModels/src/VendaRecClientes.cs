@@ -50,7 +50,13 @@ namespace Talledex.UAU.Dal.Entity.Models
                 return false;
             }
 
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            return Empresa_vrc == other.Empresa_vrc
+                && Num_Vrc == other.Num_Vrc
+                && Obra_Vrc == other.Obra_Vrc
+                && Cliente_Vrc == other.Cliente_Vrc
+                && Tipo_Vrc == other.Tipo_Vrc
+                && PorcTitular_Vrc == other.PorcTitular_Vrc
+                && EmiteBoleto_Vrc == other.EmiteBoleto_Vrc;
         }
 
         public override bool Equals(object obj) => Equals(obj as IVendaRecClientes);

@@ -321,19 +321,109 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendas);
 
         /// <summary>
-        /// Equality is decided by hash alone: two records whose hashes collide count as equal even
-        /// when their values differ. The other side's GetHashCode is reached through IDataBase, so
-        /// any IVendas takes part as long as it also implements IDataBase; one that does not makes
-        /// the cast throw.
+        /// Equality compares, field by field, every column hashed in GetHashCode. The other side is
+        /// read through IVendas, so any implementation takes part. Null gives false.
         /// </summary>
-        public bool Equals(IVendas other) => other != default(Vendas) ? (GetHashCode() == ((IDataBase)other).GetHashCode()) : false;
+        public bool Equals(IVendas other) => other != default(Vendas)
+            ? Empresa_ven == other.Empresa_ven
+                && Obra_Ven == other.Obra_Ven
+                && Num_Ven == other.Num_Ven
+                && Contrato_Ven == other.Contrato_Ven
+                && Vendedor_Ven == other.Vendedor_Ven
+                && Cliente_Ven == other.Cliente_Ven
+                && ValorTot_Ven == other.ValorTot_Ven
+                && Juros_Ven == other.Juros_Ven
+                && Multa_Ven == other.Multa_Ven
+                && Desconto_Ven == other.Desconto_Ven
+                && User_Ven == other.User_Ven
+                && IntExt_Ven == other.IntExt_Ven
+                && Data_Ven == other.Data_Ven
+                && Status_Ven == other.Status_Ven
+                && UserStatus_Ven == other.UserStatus_Ven
+                && Acrescimo_Ven == other.Acrescimo_Ven
+                && PlanoIndexador_Ven == other.PlanoIndexador_Ven
+                && JurContrato_ven == other.JurContrato_ven
+                && Adiantamento_ven == other.Adiantamento_ven
+                && StatusEscritura_Ven == other.StatusEscritura_Ven
+                && StatusCobranca_Ven == other.StatusCobranca_Ven
+                && VlrCorretagem_Ven == other.VlrCorretagem_Ven
+                && VlrLiberarCorretor_Ven == other.VlrLiberarCorretor_Ven
+                && ReajusteAnual_Ven == other.ReajusteAnual_Ven
+                && GerarResiduo_Ven == other.GerarResiduo_Ven
+                && CarenciaAtraso_Ven == other.CarenciaAtraso_Ven
+                && RetroagirIdx_Ven == other.RetroagirIdx_Ven
+                && DataBaseResiduo_Ven == other.DataBaseResiduo_Ven
+                && CorrecaoAtr_Ven == other.CorrecaoAtr_Ven
+                && CorrecaoProRata_Ven == other.CorrecaoProRata_Ven
+                && Anexos_ven == other.Anexos_ven
+                && DataCessao_Ven == other.DataCessao_Ven
+                && DataCancel_Ven == other.DataCancel_Ven
+                && CodDvg_Ven == other.CodDvg_Ven
+                && NumFin_Ven == other.NumFin_Ven
+                && AniversarioContr_Ven == other.AniversarioContr_Ven
+                && CobrarTaxaBol_Ven == other.CobrarTaxaBol_Ven
+                && DataCad_Ven == other.DataCad_Ven
+                && AlmoxCentral_Ven == other.AlmoxCentral_Ven
+                && ObraFiscal_Ven == other.ObraFiscal_Ven
+                && TipoVenda_Ven == other.TipoVenda_Ven
+                && DiaRepasse_Ven == other.DiaRepasse_Ven
+                && ValProvisaoCurto_Ven == other.ValProvisaoCurto_Ven
+                && ValProvisaoLongo_Ven == other.ValProvisaoLongo_Ven
+                && CapProvisaoCurto_Ven == other.CapProvisaoCurto_Ven
+                && CapProvisaoLongo_Ven == other.CapProvisaoLongo_Ven
+                && CarenciaAtrasoCorrecao_ven == other.CarenciaAtrasoCorrecao_ven
+                && AntecipaCorrecao_ven == other.AntecipaCorrecao_ven
+                && CobrarJurosRecPosChave_ven == other.CobrarJurosRecPosChave_ven
+                && DataIniContrato_Ven == other.DataIniContrato_Ven
+                && DataFimContrato_Ven == other.DataFimContrato_Ven
+                && TipoFianca_ven == other.TipoFianca_ven
+                && Txt1Fianca_ven == other.Txt1Fianca_ven
+                && Txt2Fianca_ven == other.Txt2Fianca_ven
+                && Txt3Fianca_ven == other.Txt3Fianca_ven
+                && DataFianca_ven == other.DataFianca_ven
+                && ValFianca_ven == other.ValFianca_ven
+                && NomeSegIncendio_ven == other.NomeSegIncendio_ven
+                && ApoliceSegIncendio_ven == other.ApoliceSegIncendio_ven
+                && ValSegIncendio_ven == other.ValSegIncendio_ven
+                && DataVencSegIncendio_ven == other.DataVencSegIncendio_ven
+                && MultaFracionada_ven == other.MultaFracionada_ven
+                && AntecipaJurosLinear_ven == other.AntecipaJurosLinear_ven
+                && ValDescontoImposto_ven == other.ValDescontoImposto_ven
+                && PeriodoMesReajuste_ven == other.PeriodoMesReajuste_ven
+                && HistLanc_ven == other.HistLanc_ven
+                && HistLancRec_ven == other.HistLancRec_ven
+                && HistLancJurosCorrecao_ven == other.HistLancJurosCorrecao_ven
+                && ZerarCorrecaoNegativa_ven == other.ZerarCorrecaoNegativa_ven
+                && JuroAtrasoMensal_ven == other.JuroAtrasoMensal_ven
+                && CorrecaoCrescente_ven == other.CorrecaoCrescente_ven
+                && SPEDPisCofins_ven == other.SPEDPisCofins_ven
+                && CorrecaoAtrasoPerson_ven == other.CorrecaoAtrasoPerson_ven
+                && ContratoCEF_ven == other.ContratoCEF_ven
+                && Atividade_ven == other.Atividade_ven
+                && ValProvisaoCurtoBaixa_ven == other.ValProvisaoCurtoBaixa_ven
+                && ValProvisaoLongoBaixa_ven == other.ValProvisaoLongoBaixa_ven
+                && ValProvisaoCurtoCessao_ven == other.ValProvisaoCurtoCessao_ven
+                && ValProvisaoLongoCessao_ven == other.ValProvisaoLongoCessao_ven
+                && CapProvisaoCurtoBaixa_ven == other.CapProvisaoCurtoBaixa_ven
+                && CapProvisaoLongoBaixa_ven == other.CapProvisaoLongoBaixa_ven
+                && HistLancBaixaProvisao_ven == other.HistLancBaixaProvisao_ven
+                && Validador_ven == other.Validador_ven
+                && JurosAnual_ven == other.JurosAnual_ven
+                && PeriodoMesJuros_ven == other.PeriodoMesJuros_ven
+                && ValPrestServico_ven == other.ValPrestServico_ven
+                && AnteciparCorrecaoProxPer_ven == other.AnteciparCorrecaoProxPer_ven
+                && RET_ven == other.RET_ven
+                && NumRet_ven == other.NumRet_ven
+                && NumCsf_ven == other.NumCsf_ven
+                && UtilizarDescUltimaParc_ven == other.UtilizarDescUltimaParc_ven
+            : false;
 
         /// <summary>
         /// The hash folds in every mapped column, key and non-key alike, so changing any property,
         /// even a history text or provision value, changes both the hash and the result of Equals.
-        /// A property added to the table region must also be added here, or two records differing
-        /// only in it will compare equal. Because the hash moves with the data, an instance must
-        /// not be mutated while it sits in a hash-based set or dictionary key.
+        /// A property added to the table region must also be added here and to Equals, or two
+        /// records differing only in it will compare equal. Because the hash moves with the data,
+        /// an instance must not be mutated while it sits in a hash-based set or dictionary key.
         /// </summary>
         public override int GetHashCode() =>
             HashCode.Start

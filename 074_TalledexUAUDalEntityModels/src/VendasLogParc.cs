@@ -101,14 +101,35 @@ namespace Talledex.UAU.Dal.Entity.Models
              => Equals(obj as IVendasLogParc);
 
         /// <summary>
-        /// Equality compares the hash over all twenty-two fields, so values, rates, dates and grace
+        /// Equality compares all twenty-two hashed fields, so values, rates, dates and grace
         /// settings must all match.
         /// </summary>
         public bool Equals(IVendasLogParc other) {
             if (other is null) {
                 return false;
             }
-            return GetHashCode() == other.GetHashCode();
+            return Empresa_vlp == other.Empresa_vlp
+                && NumVen_Vlp == other.NumVen_Vlp
+                && Obra_Vlp == other.Obra_Vlp
+                && NumParam_Vlp == other.NumParam_Vlp
+                && Tipo_Vlp == other.Tipo_Vlp
+                && NumParc_Vlp == other.NumParc_Vlp
+                && Valor_Vlp == other.Valor_Vlp
+                && Juros_Vlp == other.Juros_Vlp
+                && Como_Vlp == other.Como_Vlp
+                && IdxReaj_Vlp == other.IdxReaj_Vlp
+                && Amort_Vlp == other.Amort_Vlp
+                && BeginEnd_Vlp == other.BeginEnd_Vlp
+                && DtParc_Vlp == other.DtParc_Vlp
+                && DtJuros_Vlp == other.DtJuros_Vlp
+                && DtReaj_Vlp == other.DtReaj_Vlp
+                && DtJurosComJuros_vlp == other.DtJurosComJuros_vlp
+                && DataSegJuros_vlp == other.DataSegJuros_vlp
+                && PorcSegJuros_vlp == other.PorcSegJuros_vlp
+                && CarenciaAtraso_vlp == other.CarenciaAtraso_vlp
+                && CarenciaAtrasoCorrecao_vlp == other.CarenciaAtrasoCorrecao_vlp
+                && CobrarJurosProRata_vlp == other.CobrarJurosProRata_vlp
+                && CobrarJurosProRataPrimeiroMes_Vlp == other.CobrarJurosProRataPrimeiroMes_Vlp;
         }
 
         /// <summary>

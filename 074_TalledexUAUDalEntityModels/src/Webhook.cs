@@ -44,15 +44,23 @@ namespace Talledex.UAU.Dal.Entity.Models
         public int CodigoEvento_whook { get; set; }
 
         /// <summary>
-        /// Equality compares hash codes only; different registrations whose hashes collide would
-        /// compare equal.
+        /// Equality compares every field that GetHashCode combines, so different registrations
+        /// never compare equal through a hash collision.
         /// </summary>
         public bool Equals(IWebhook other)
         {
             if (other == null)
                 return false;
 
-            return GetHashCode() == other.GetHashCode();
+            return Codigo_whook == other.Codigo_whook
+                && Nome_whook == other.Nome_whook
+                && Url_whook == other.Url_whook
+                && Hmacsecret_whook == other.Hmacsecret_whook
+                && DataCriacao_whook == other.DataCriacao_whook
+                && UsuarioCriacao_whook == other.UsuarioCriacao_whook
+                && DataAlteracao_whook == other.DataAlteracao_whook
+                && UsuarioAlteracao_whook == other.UsuarioAlteracao_whook
+                && CodigoEvento_whook == other.CodigoEvento_whook;
         }
 
         public override bool Equals(object obj)

@@ -43,17 +43,25 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// Other IInadimpRecup implementations are accepted, but the cast below requires them to
-        /// also implement IDataBase, or it throws InvalidCastException.
+        /// Compares, field by field, every property hashed in GetHashCode, reading the other side
+        /// through IInadimpRecup, so other implementations are accepted.
         /// </summary>
         public bool Equals(IInadimpRecup other)
         {
             if (other == null)
                 return false;
 
-            // Comparing hashes means two distinct rows with colliding hashes are treated as the
-            // same record. The key Num_iep is only one of the hashed inputs.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // The key Num_iep is only one of the compared fields.
+            return this.Num_iep == other.Num_iep
+                && this.Empresa_iep == other.Empresa_iep
+                && this.Obra_iep == other.Obra_iep
+                && this.NumVend_iep == other.NumVend_iep
+                && this.NumParc_iep == other.NumParc_iep
+                && this.TipoPrc_iep == other.TipoPrc_iep
+                && this.NumParcGer_iep == other.NumParcGer_iep
+                && this.DataCad_iep == other.DataCad_iep
+                && this.UsrCad_iep == other.UsrCad_iep
+                && this.Status_iep == other.Status_iep;
         }
 
         public override int GetHashCode()

@@ -33,17 +33,22 @@ namespace Talledex.UAU.Dal.Dto.Models
         }
 
         /// <summary>
-        /// The other instance must also implement IDataBase for the cast below to succeed. Null
-        /// returns false before any cast.
+        /// Compares, field by field, every property hashed in GetHashCode. Null returns false
+        /// before any field is read.
         /// </summary>
         public bool Equals(IInsumoOrcaDesconto other)
         {
             if (other == null)
                 return false;
 
-            // Equality rests on the hash, so a hash collision between different rows compares
-            // equal.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // Porc_ciod is a double, so it is compared with Equals, as its hash is computed.
+            return this.Num_ciod == other.Num_ciod
+                && this.NumInsO_ciod == other.NumInsO_ciod
+                && this.InsumoDesc_ciod == other.InsumoDesc_ciod
+                && this.Porc_ciod.Equals(other.Porc_ciod)
+                && this.TVenc_ciod == other.TVenc_ciod
+                && this.DataCad_ciod == other.DataCad_ciod
+                && this.UsrCad_ciod == other.UsrCad_ciod;
         }
 
         public override int GetHashCode()

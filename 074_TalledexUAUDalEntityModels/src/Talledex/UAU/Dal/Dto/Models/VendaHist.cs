@@ -7,9 +7,9 @@ namespace Talledex.UAU.Dal.Dto.Models
     using System.Runtime.Serialization;
 
     /// <summary>
-    /// Snapshot of a sale's contract terms kept as history. Two instances count as equal when their
-    /// GetHashCode values match, so every property added here must also be fed into GetHashCode, or
-    /// changes to it will not affect equality.
+    /// Snapshot of a sale's contract terms kept as history. Two instances count as equal when every
+    /// property fed into GetHashCode matches, so every property added here must also be fed into
+    /// GetHashCode and compared in Equals, or changes to it will not affect equality.
     /// </summary>
     public class VendaHist : IVendaHist
     {
@@ -331,19 +331,119 @@ namespace Talledex.UAU.Dal.Dto.Models
         public DateTime DataAssinaturaCessao_vhist { get; set; }
 
         /// <summary>
-        /// Equality is decided by comparing hash codes, not by comparing fields one by one. Two
-        /// records with different values whose hashes happen to collide will report as equal. A
-        /// null argument returns false.
+        /// Equality compares, field by field, every property hashed in GetHashCode, in the same
+        /// order. NumRet_vhist is not hashed and so is not compared. A null argument returns false.
         /// </summary>
         public bool Equals(IVendaHist other)
         {
-            // Guards the cast below, which would otherwise dereference null.
+            // Guards the member reads below, which would otherwise dereference null.
             if (other == null) return false;
 
-            // The argument is cast to IDataBase to reach its GetHashCode. The result therefore
-            // depends on the other object's own hash, which may be computed over a different set
-            // of fields if it is another IVendaHist implementation.
-            return this.GetHashCode() == ((IDataBase)other).GetHashCode();
+            // The other side is read through IVendaHist, so any implementation is compared on the
+            // same fields.
+            return this.Adiantamento_vhist == other.Adiantamento_vhist
+                && this.AlmoxCentral_vhist == other.AlmoxCentral_vhist
+                && this.Anexos_vhist == other.Anexos_vhist
+                && this.AniversarioContr_vhist == other.AniversarioContr_vhist
+                && this.AntecipaCorrecao_vhist == other.AntecipaCorrecao_vhist
+                && this.AntecipaJurosLinear_vhist == other.AntecipaJurosLinear_vhist
+                && this.AnteciparCorrecaoProxPer_vhist == other.AnteciparCorrecaoProxPer_vhist
+                && this.ApoliceSegIncendio_vhist == other.ApoliceSegIncendio_vhist
+                && this.Atividade_vhist == other.Atividade_vhist
+                && this.CapProvisaoCurtoBaixa_vhist == other.CapProvisaoCurtoBaixa_vhist
+                && this.CapProvisaoCurto_vhist == other.CapProvisaoCurto_vhist
+                && this.CapProvisaoLongoBaixa_vhist == other.CapProvisaoLongoBaixa_vhist
+                && this.CapProvisaoLongo_vhist == other.CapProvisaoLongo_vhist
+                && this.CarenciaAtrasoCorrecao_vhist == other.CarenciaAtrasoCorrecao_vhist
+                && this.CarenciaAtraso_vhist == other.CarenciaAtraso_vhist
+                && this.Cliente_vhist == other.Cliente_vhist
+                && this.CobrarJurosRecPosChave_vhist == other.CobrarJurosRecPosChave_vhist
+                && this.CobrarTaxaBol_vhist == other.CobrarTaxaBol_vhist
+                && this.CodDvg_vhist == other.CodDvg_vhist
+                && this.ContratoCEF_vhist == other.ContratoCEF_vhist
+                && this.Contrato_vhist == other.Contrato_vhist
+                && this.CorreacaoAtr_vhist == other.CorreacaoAtr_vhist
+                && this.CorrecaoAtrasoPerson_vhist == other.CorrecaoAtrasoPerson_vhist
+                && this.CorrecaoCrescente_vhist == other.CorrecaoCrescente_vhist
+                && this.CorrecaoProRata_vhist == other.CorrecaoProRata_vhist
+                && this.DataAprovacao_vhist == other.DataAprovacao_vhist
+                && this.DataAssinaturaCessao_vhist == other.DataAssinaturaCessao_vhist
+                && this.DataBaseResiduo_vhist == other.DataBaseResiduo_vhist
+                && this.DataCadVen_vhist == other.DataCadVen_vhist
+                && this.DataCad_vhist == other.DataCad_vhist
+                && this.DataCancel_vhist == other.DataCancel_vhist
+                && this.DataCessao_vhist == other.DataCessao_vhist
+                && this.DataFianca_vhist == other.DataFianca_vhist
+                && this.DataFimContrato_vhist == other.DataFimContrato_vhist
+                && this.DataIniContrato_vhist == other.DataIniContrato_vhist
+                && this.DataMnt_vhist == other.DataMnt_vhist
+                && this.DataVencSegIncendio_vhist == other.DataVencSegIncendio_vhist
+                && this.DataVen_vhist == other.DataVen_vhist
+                && this.DiaRepasse_vhist == other.DiaRepasse_vhist
+                && this.Empresa_vhist == other.Empresa_vhist
+                && this.GerarResiduo_vhist == other.GerarResiduo_vhist
+                && this.HistLancBaixaProvisao_vhist == other.HistLancBaixaProvisao_vhist
+                && this.HistLancJurosCorrecao_vhist == other.HistLancJurosCorrecao_vhist
+                && this.HistLancRec_vhist == other.HistLancRec_vhist
+                && this.HistLanc_vhist == other.HistLanc_vhist
+                && this.IntExt_vhist == other.IntExt_vhist
+                && this.JurContrato_vhist == other.JurContrato_vhist
+                && this.JuroAtrasoMensal_vhist == other.JuroAtrasoMensal_vhist
+                && this.JurosAnual_vhist == other.JurosAnual_vhist
+                && this.Juros_vhist == other.Juros_vhist
+                && this.MultaFracionada_vhist == other.MultaFracionada_vhist
+                && this.Multa_vhist == other.Multa_vhist
+                && this.NomeSegIncendio_vhist == other.NomeSegIncendio_vhist
+                && this.NumCsf_vhist == other.NumCsf_vhist
+                && this.NumFin_vhist == other.NumFin_vhist
+                && this.NumNovaVend_vhist == other.NumNovaVend_vhist
+                && this.NumVend_vhist == other.NumVend_vhist
+                && this.Num_vhist == other.Num_vhist
+                && this.ObraFiscal_vhist == other.ObraFiscal_vhist
+                && this.Obra_vhist == other.Obra_vhist
+                && this.PendenteValidarAlcada_vhist == other.PendenteValidarAlcada_vhist
+                && this.PeriodoMesJuros_vhist == other.PeriodoMesJuros_vhist
+                && this.PeriodoMesReajuste_vhist == other.PeriodoMesReajuste_vhist
+                && this.PlanoIndexador_vhist == other.PlanoIndexador_vhist
+                && this.ReajusteAnual_vhist == other.ReajusteAnual_vhist
+                && this.Retroagirldx_vhist == other.Retroagirldx_vhist
+                && this.RET_vhist == other.RET_vhist
+                && this.SPEDPisCofins_vhist == other.SPEDPisCofins_vhist
+                && this.StatusCobranca_vhist == other.StatusCobranca_vhist
+                && this.StatusEscritura_vhist == other.StatusEscritura_vhist
+                && this.StatusVen_vhist == other.StatusVen_vhist
+                && this.TipoFianca_vhist == other.TipoFianca_vhist
+                && this.TipoMnt_vhist == other.TipoMnt_vhist
+                && this.TipoVenda_vhist == other.TipoVenda_vhist
+                && this.Txt1Fianca_vhist == other.Txt1Fianca_vhist
+                && this.Txt2Fianca_vhist == other.Txt2Fianca_vhist
+                && this.Txt3Fianca_vhist == other.Txt3Fianca_vhist
+                && this.UsrAprovacao_vhist == other.UsrAprovacao_vhist
+                && this.UsrCadVen_vhist == other.UsrCadVen_vhist
+                && this.UsrCad_vhist == other.UsrCad_vhist
+                && this.UsrStatus_vhist == other.UsrStatus_vhist
+                && this.UtilizarDescUltimaParc_vhist == other.UtilizarDescUltimaParc_vhist
+                && this.ValAcrescimoReneg_vhist == other.ValAcrescimoReneg_vhist
+                && this.ValAcrescimo_vhist == other.ValAcrescimo_vhist
+                && this.ValCorretagem_vhist == other.ValCorretagem_vhist
+                && this.ValDescontoImposto_vhist == other.ValDescontoImposto_vhist
+                && this.ValDescontoReneg_vhist == other.ValDescontoReneg_vhist
+                && this.ValDesconto_vhist == other.ValDesconto_vhist
+                && this.ValFianca_vhist == other.ValFianca_vhist
+                && this.Validador_vhist == other.Validador_vhist
+                && this.ValLiberarCorretor_vhist == other.ValLiberarCorretor_vhist
+                && this.ValorTot_vhist == other.ValorTot_vhist
+                && this.ValPrestServico_vhist == other.ValPrestServico_vhist
+                && this.ValProvisaoCurtoBaixa_vhist == other.ValProvisaoCurtoBaixa_vhist
+                && this.ValProvisaoCurtoCessao_vhist == other.ValProvisaoCurtoCessao_vhist
+                && this.ValProvisaoCurto_vhist == other.ValProvisaoCurto_vhist
+                && this.ValProvisaoLongoBaixa_vhist == other.ValProvisaoLongoBaixa_vhist
+                && this.ValProvisaoLongoCessao_vhist == other.ValProvisaoLongoCessao_vhist
+                && this.ValProvisaoLongo_vhist == other.ValProvisaoLongo_vhist
+                && this.ValRenegociado_vhist == other.ValRenegociado_vhist
+                && this.ValSegIncendio_vhist == other.ValSegIncendio_vhist
+                && this.Vendedor_vhist == other.Vendedor_vhist
+                && this.ZerarCorrecaoNegativa_vhist == other.ZerarCorrecaoNegativa_vhist;
         }
 
         /// <summary>
@@ -480,7 +580,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 hash = hash.Hash(this.ValSegIncendio_vhist);
                 hash = hash.Hash(this.Vendedor_vhist);
                 // Last field combined. A new property must be inserted in its alphabetical slot
-                // and also added to the class above.
+                // and also added to the class above and to Equals.
                 hash = hash.Hash(this.ZerarCorrecaoNegativa_vhist);
 
                 return hash;
