@@ -7,8 +7,8 @@ using Talledex.UAU.Helpers.Estruturas;
 namespace Talledex.UAU.Dal.Core.SqlServer.Commands
 {
     /// <summary>
-    /// Wraps either a whole SqlException or one of its SqlErrors. Equality rests only on the hash
-    /// of line, message, number, procedure, server and source.
+    /// Wraps either a whole SqlException or one of its SqlErrors. Equality compares line, message,
+    /// number, procedure, server and source.
     /// </summary>
     class UauSqlException : IEquatable<UauSqlException>
     {
@@ -35,8 +35,8 @@ namespace Talledex.UAU.Dal.Core.SqlServer.Commands
                 foreach (System.Data.SqlClient.SqlError item in value.Errors)
                 {
                     var igua = new UauSqlException(item);
-                    // Errors that hash the same as one already kept are skipped, so repeated SQL
-                    // messages are listed once.
+                    // Errors equal to one already kept are skipped, so repeated SQL messages are
+                    // listed once.
                     if (lis.FindIndex(x => x.Equals(igua)) == -1)
                         if (!this.Equals(igua))
                             lis.Add(igua);
@@ -63,13 +63,18 @@ namespace Talledex.UAU.Dal.Core.SqlServer.Commands
         }
 
         /// <summary>
-        /// Two distinct errors whose six values collide in the hash also compare equal.
+        /// Two errors are equal when all six values hashed in GetHashCode match.
         /// </summary>
         public bool Equals(UauSqlException other)
         {
             if (other == null)
                 return false;
-            return GetHashCode() == other.GetHashCode();
+            return LineNumber == other.LineNumber
+                && Message == other.Message
+                && Number == other.Number
+                && Procedure == other.Procedure
+                && Server == other.Server
+                && Source == other.Source;
         }
 
         public int LineNumber

@@ -133,16 +133,33 @@ namespace Talledex.UAU.Dal.Entity
         }
 
         /// <summary>
-        /// Equality means matching hash codes, so a hash collision between different parameter sets
-        /// would report them as equal.
+        /// Equality compares every property hashed in GetHashCode, so different parameter sets are
+        /// never reported equal even when their hashes collide.
         /// </summary>
         public bool Equals(IParametroVendaFinanciamento other)
         {
             if (other == null) return false;
 
-            // Compares against the other object's own IDataBase hash, which follows that type's
-            // GetHashCode rather than this one.
-            return GetHashCode() == ((IDataBase)other).GetHashCode();
+            return NumParam_pvf == other.NumParam_pvf
+                && Empresa_pvf == other.Empresa_pvf
+                && Obra_pvf == other.Obra_pvf
+                && NumVend_pvf == other.NumVend_pvf
+                && CobrarMulta_pvf == other.CobrarMulta_pvf
+                && CobrarJurosAtr_pvf == other.CobrarJurosAtr_pvf
+                && CobrarCorrecao_pvf == other.CobrarCorrecao_pvf
+                && CobrarJurosProRataPrimeiroMes_pvf == other.CobrarJurosProRataPrimeiroMes_pvf
+                && CobrarJurosProRata_pvf == other.CobrarJurosProRata_pvf
+                && JurosParc_pvf == other.JurosParc_pvf
+                && IdHistorico_pvf == other.IdHistorico_pvf
+                && AmortParc_pvf == other.AmortParc_pvf
+                && BegEndParc_pvf == other.BegEndParc_pvf
+                && DtJurosComJuros_pvf == other.DtJurosComJuros_pvf
+                && CarenciaAtraso_pvf == other.CarenciaAtraso_pvf
+                && CarenciaAtrasoCorrecao_pvf == other.CarenciaAtrasoCorrecao_pvf
+                && DtIdxParc_pvf == other.DtIdxParc_pvf
+                && IdxReaj_pvf == other.IdxReaj_pvf
+                && PorcSegJuros_pvf == other.PorcSegJuros_pvf
+                && TipoPar_pvf == other.TipoPar_pvf;
         }
     }
 }
