@@ -67,10 +67,14 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
         /// <summary>
         /// Every parameter is bound as a string, so the script must convert values itself where it
         /// compares them to non-text columns. A duplicate key replaces the earlier value in
-        /// DynamicParameters.
+        /// DynamicParameters. An empty script, as the de-para builds when no mapped column has a
+        /// value, is not run.
         /// </summary>
         public void ExecuteScriptSincronismo(string query, IEnumerable<KeyValuePair<string, string>> parametros)
         {
+            if (string.IsNullOrEmpty(query))
+                return;
+
             DynamicParameters param = new DynamicParameters();
             foreach (KeyValuePair<string, string> parametro in parametros)
             {

@@ -111,9 +111,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             {
                 var servico = udt.NewService<IIntegracaoWebserviceHCMService>();
                 udt.Begin();
-                // An empty script means no mapped column had a value, so nothing is run.
-                if (_script.Length > 0)
-                    servico.ExecuteScriptSincronismo(_script, parametros);
+                servico.ExecuteScriptSincronismo(_script, parametros);
                 udt.Commit();
             }
 
@@ -132,9 +130,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             // This overload does not own udt: it begins and commits on the caller's unit of work
             // and leaves the configuration in place for the next call.
             udt.Begin();
-            // An empty script means no mapped column had a value, so nothing is run.
-            if (_script.Length > 0)
-                servico.ExecuteScriptSincronismo(_script, parametros);
+            servico.ExecuteScriptSincronismo(_script, parametros);
             udt.Commit();
         }
 
@@ -151,9 +147,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             {
                 var servico = udt.NewService<IIntegracaoWebserviceHCMService>();
                 udt.Begin();
-                // An empty script means no mapped column had a value, so nothing is run.
-                if (_script.Length > 0)
-                    servico.ExecuteScriptSincronismo(_script, parametros);
+                servico.ExecuteScriptSincronismo(_script, parametros);
                 udt.Commit();
             }
 
@@ -173,9 +167,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
 
             var parametros = itensResultado.Where(x => _script.Contains(x.Key));
             var servico = udt.NewService<IIntegracaoWebserviceHCMService>();
-            // An empty script means no mapped column had a value, so nothing is run.
-            if (_script.Length > 0)
-                servico.ExecuteScriptSincronismo(_script, parametros);
+            servico.ExecuteScriptSincronismo(_script, parametros);
         }
 
         /// <summary>
