@@ -108,8 +108,6 @@ namespace Backend.Tests
         {
             using (var c = _db.Open())
             {
-                new SqlCommand("CREATE TABLE [HistoricoPadrao] ([Codigo_cger] VARCHAR(30) NOT NULL PRIMARY KEY, [Desc_cger] VARCHAR(300) NULL, [Anexos_Cger] TINYINT NULL,\n" +
-                    "  [UsrCad_cger] VARCHAR(8) NULL, [DataCad_cger] DATETIME NULL, [Tipo_cger] TINYINT NULL)", c).ExecuteNonQuery();
                 c.Insert(new HistoricoPadrao { Codigo_cger = "H29001", Desc_cger = "Pagamento", UsrCad_cger = "ana", DataCad_cger = new DateTime(2024, 5, 1) });
                 Assert.Equal("Pagamento", c.Get<HistoricoPadrao>("H29001").Desc_cger);
             }
@@ -120,9 +118,6 @@ namespace Backend.Tests
         {
             using (var c = _db.Open())
             {
-                new SqlCommand("CREATE TABLE [VendaImposto] ([Empresa_vimp] SMALLINT NOT NULL, [Obra_vimp] VARCHAR(5) NOT NULL, [NumVend_vimp] INT NOT NULL, [CodDescCon_vimp] VARCHAR(5) NOT NULL,\n" +
-                    "  [CAP_vimp] VARCHAR(30) NULL, [ValBase_vimp] NUMERIC(18,6) NULL, [PorcImposto_vimp] NUMERIC(18,6) NULL, [ValImposto_vimp] NUMERIC(18,6) NULL,\n" +
-                    "  [HistLanc_vimp] VARCHAR(500) NULL, PRIMARY KEY ([CodDescCon_vimp], [Empresa_vimp], [NumVend_vimp], [Obra_vimp]))", c).ExecuteNonQuery();
                 Assert.Equal(1, c.InsertBulk(new IVendaImposto[] { new VendaImposto { Empresa_vimp = 1, Obra_vimp = "OB01", NumVend_vimp = 29001, CodDescCon_vimp = "ISS", CAP_vimp = "1.01" } }));
                 Assert.Equal("1.01", c.Get<VendaImposto>(new { Empresa_vimp = (short)1, Obra_vimp = "OB01", NumVend_vimp = 29001, CodDescCon_vimp = "ISS" }).CAP_vimp);
             }
@@ -149,6 +144,11 @@ namespace Backend.Tests
                 "  [TipoPara_par] VARCHAR(3) NULL, [UsrCad_par] VARCHAR(8) NULL, [CategParc_par] TINYINT NULL, [ForaIRPF_par] BIT NULL, [DesconsiderarNoDescQuitacao_par] BIT NULL,\n" +
                 "  [DesconsiderarNoEnvioPorEmail_par] BIT NULL, [DesconsiderarNoRateioCobranca_par] BIT NULL, [CategMovFin_par] VARCHAR(5) NULL, [Financiamento_par] BIT NULL,\n" +
                 "  [Cap_par] VARCHAR(30) NULL, [TipoSerie_par] TINYINT NULL, [AplicarCurvaObra_par] BIT NULL)\n" +
+                "CREATE TABLE [HistoricoPadrao] ([Codigo_cger] VARCHAR(30) NOT NULL PRIMARY KEY, [Desc_cger] VARCHAR(300) NULL, [Anexos_Cger] TINYINT NULL,\n" +
+                "  [UsrCad_cger] VARCHAR(8) NULL, [DataCad_cger] DATETIME NULL, [Tipo_cger] TINYINT NULL)\n" +
+                "CREATE TABLE [VendaImposto] ([Empresa_vimp] SMALLINT NOT NULL, [Obra_vimp] VARCHAR(5) NOT NULL, [NumVend_vimp] INT NOT NULL, [CodDescCon_vimp] VARCHAR(5) NOT NULL,\n" +
+                "  [CAP_vimp] VARCHAR(30) NULL, [ValBase_vimp] NUMERIC(18,6) NULL, [PorcImposto_vimp] NUMERIC(18,6) NULL, [ValImposto_vimp] NUMERIC(18,6) NULL,\n" +
+                "  [HistLanc_vimp] VARCHAR(500) NULL, PRIMARY KEY ([CodDescCon_vimp], [Empresa_vimp], [NumVend_vimp], [Obra_vimp]))\n" +
                 "INSERT INTO Parcelas (Tipo_par, Descricao_par, AtInat_par) VALUES ('E', 'Entrada', 1)", c))
                 cmd.ExecuteNonQuery();
             _created = true;
