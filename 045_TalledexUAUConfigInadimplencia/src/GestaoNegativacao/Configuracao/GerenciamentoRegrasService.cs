@@ -555,57 +555,6 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
         #endregion
 
         #region Delete
-        /// <summary>
-        /// Efetua a exclusão da regra de inadimplência
-        /// </summary>
-        /// <param name="value">Regra de negativação</param>
-        /// <returns>Retorna true, caso tenha deletado o registro, e false, caso tenha ocorrido algum erro.</returns>
-        public IResultValue<bool> DeleteRegras<T>(T value) where T : class, IRegrasInadimplencia
-        {
-            using (IUauSqlUnitOfWork unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())
-            {
-                IResultCreate<bool> result = ResultValueEx.NewResultValue<bool>();
-                var regrasInadimplenciaService = unitOfWork.NewService<IRegrasInadimplenciaService>();
-
-                try
-                {
-                    unitOfWork.Begin();
-
-                    // When no rule exists for the id, nothing is deleted and the result is
-                    // returned without a status or message being set.
-                    var regraInadimplencia = regrasInadimplenciaService.ConsultarRegraInadimplencia(value.Id_rin);
-                    if (regraInadimplencia != null)
-                    {
-                        bool resultTable = regrasInadimplenciaService.DeleteRegrasInadimplencia(regraInadimplencia);
-                        if (!resultTable)
-                        {
-                            result.AddResultValid(resultTable);
-                            result.Status = StatusReturn.BadRequest;
-                            result.AddMessage("Não foi possível excluir registro da tabela de regras de inadimplência", StatusPendencia.ErroDeSistema);
-                            // The open unit of work is aborted before returning, so no partial
-                            // delete is kept.
-                            unitOfWork.Abort();
-                            return result;
-                        }
-
-                        unitOfWork.Commit();
-
-                        result.AddResultValid(resultTable);
-                        result.Status = StatusReturn.Ok;
-                        result.AddMessage("Registro deletado com sucesso!", StatusPendencia.ErroDeSistema);
-                    }
-
-                    return result;
-                }
-                catch (Exception ex)
-                {
-                    result.Status = StatusReturn.InternalServerError;
-                    result.AddMessage("Erro ao deletar registro: " + ex.Message, StatusPendencia.ErroDeSistema);
-                    return result;
-                }
-            }
-        }
-
         public IResultValue<bool> DeleteRegrasConfig<T>(T value) where T : class, IRegrasInadimplencia
         {
             using (IUauSqlUnitOfWork unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())
