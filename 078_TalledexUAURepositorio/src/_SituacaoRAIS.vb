@@ -588,11 +588,9 @@ Public MustInherit Class _SituacaoRAIS
         ' returned.
         If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then        
             objSituacaoRAISInfo.Codigo_SitR = Me.Codigo_SitR
-            ' When the description is null it is not copied, so the returned object keeps its
-            ' default for that column.
-            If Me.IsColumnNull(ColumnNames.Descricao_SitR) Then
-                Me.SetColumnNull(ColumnNames.Descricao_SitR)
-            Else
+            ' When the description is null it is not copied, so the returned object keeps it
+            ' unset, which its IsColumnNull reads as null.
+            If Not Me.IsColumnNull(ColumnNames.Descricao_SitR) Then
                 objSituacaoRAISInfo.Descricao_SitR = Me.Descricao_SitR
             End If
         End If
