@@ -127,12 +127,12 @@ Public Class insumossgqInfo
 
 
 	''' <summary>
-	''' The getter narrows the nullable field to Byte. That throws if no value has been set, as
+	''' The getter narrows the nullable field to Byte. It returns 0 if no value has been set, as
 	''' after the empty constructor.
 	''' </summary>
 	Public Overridable Property Verifi_ins() As Byte
 		Get
-			Return _Verifi_ins
+			Return _Verifi_ins.GetValueOrDefault()
      	End Get
     Set(ByVal value As Byte)
         _Verifi_ins = value
