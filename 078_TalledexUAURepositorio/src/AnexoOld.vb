@@ -213,9 +213,7 @@ Partial Public Class AnexoOld
         Dim objAnexoOldInfo As New AnexoOldInfo
 
         If (Not (Me.DefaultView.EOF) And Not Me.DefaultView.BOF) Then
-            If Me.IsColumnNull(objAnexoOldInfo.ColumnNames.Arq_anexoold) Then
-                Me.SetColumnNull(objAnexoOldInfo.ColumnNames.Arq_anexoold)
-            Else
+            If Not Me.IsColumnNull(objAnexoOldInfo.ColumnNames.Arq_anexoold) Then
                 objAnexoOldInfo.Arq_anexoold = Me.Arq_anexoold
             End If
             objAnexoOldInfo.Name_anexoold = Me.Name_anexoold

@@ -1178,18 +1178,14 @@ Public Function GetInfoData() As ArquivoVinculadoInfo
     If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
         objArquivoVinculadoInfo.Num_arq = Me.Num_arq
         objArquivoVinculadoInfo.Identificador_arq = Me.Identificador_arq
-        If Me.IsColumnNull("Empresa_arq") Then
-            Me.SetColumnNull(ColumnNames.Empresa_arq)
-        Else
+        If Not Me.IsColumnNull("Empresa_arq") Then
             objArquivoVinculadoInfo.Empresa_arq = Me.Empresa_arq
         End If
         objArquivoVinculadoInfo.Caminho_arq = Me.Caminho_arq
         objArquivoVinculadoInfo.UsrCad_arq = Me.UsrCad_arq
         objArquivoVinculadoInfo.DataCad_arq = Me.DataCad_arq
         objArquivoVinculadoInfo.Origem_arq = Me.Origem_arq
-        If Me.IsColumnNull("NumArc_arq") Then
-            Me.SetColumnNull(ColumnNames.NumArc_arq)
-        Else
+        If Not Me.IsColumnNull("NumArc_arq") Then
             objArquivoVinculadoInfo.NumArc_arq = Me.NumArc_arq
         End If
         objArquivoVinculadoInfo.Compactado_arq = Me.Compactado_arq

@@ -664,9 +664,7 @@ Public MustInherit Class _CodigoServicoFiscalCNAE
 		    objCodigoServicoFiscalCNAEInfo.DeduzirNfINSSAdicional_csfc = Me.DeduzirNfINSSAdicional_csfc
             ' A null TipoINSSAdicional_csfc leaves the Info field at its default instead of
             ' copying a value.
-            If Me.IsColumnNull(ColumnNames.TipoINSSAdicional_csfc) Then
-                Me.SetColumnNull(ColumnNames.TipoINSSAdicional_csfc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoINSSAdicional_csfc) Then
                 objCodigoServicoFiscalCNAEInfo.TipoINSSAdicional_csfc = Me.TipoINSSAdicional_csfc
             End If
 		End If      

@@ -1758,19 +1758,13 @@ Public Function GetInfoData() As CodigoServicoFiscalPrefeituraInfo
         objCodigoServicoFiscalPrefeituraInfo.CodServico_csfp = Me.CodServico_csfp
         ' For a null optional text column the info field is not assigned and keeps its
         ' default.
-        If Me.IsColumnNull(ColumnNames.CodTributacaoMunicipio_csfp) Then
-            Me.SetColumnNull(ColumnNames.CodTributacaoMunicipio_csfp)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.CodTributacaoMunicipio_csfp) Then
             objCodigoServicoFiscalPrefeituraInfo.CodTributacaoMunicipio_csfp = Me.CodTributacaoMunicipio_csfp
         End If
-        If Me.IsColumnNull(ColumnNames.NaturezaOperacao_csfp) Then
-            Me.SetColumnNull(ColumnNames.NaturezaOperacao_csfp)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.NaturezaOperacao_csfp) Then
             objCodigoServicoFiscalPrefeituraInfo.NaturezaOperacao_csfp = Me.NaturezaOperacao_csfp
         End If
-        If Me.IsColumnNull(ColumnNames.RegimeEspecialTributacao_csfp) Then
-            Me.SetColumnNull(ColumnNames.RegimeEspecialTributacao_csfp)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.RegimeEspecialTributacao_csfp) Then
             objCodigoServicoFiscalPrefeituraInfo.RegimeEspecialTributacao_csfp = Me.RegimeEspecialTributacao_csfp
         End If
         objCodigoServicoFiscalPrefeituraInfo.ReterISSNoMunicipio_csfp = Me.ReterISSNoMunicipio_csfp

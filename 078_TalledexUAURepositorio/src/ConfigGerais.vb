@@ -871,9 +871,7 @@ End Class
         If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objConfigGeraisInfo.Item_cfg = Me.Item_cfg
             objConfigGeraisInfo.Configuracao_cfg = Me.Configuracao_cfg
-            If Me.IsColumnNull("Valor_cfg") Then
-                Me.SetColumnNull("Valor_cfg")
-            Else
+            If Not Me.IsColumnNull("Valor_cfg") Then
                 objConfigGeraisInfo.Valor_cfg = Me.Valor_cfg
             End If
 

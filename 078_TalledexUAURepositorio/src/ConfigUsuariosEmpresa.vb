@@ -1047,9 +1047,7 @@ Public Function GetInfoData() As ConfigUsuariosEmpresaInfo
 			objConfigUsuariosEmpresaInfo.Usuario_cfg = Me.Usuario_cfg
 			objConfigUsuariosEmpresaInfo.Configuracao_cfg = Me.Configuracao_cfg
 			' When Valor_cfg is null, the Info object's Valor_cfg is left at its default.
-			If (Me.IsColumnNull(ColumnNames.Valor_cfg)) Then
-			Me.SetColumnNull(ColumnNames.Valor_cfg)
-		Else 	
+			If Not Me.IsColumnNull(ColumnNames.Valor_cfg) Then
 			objConfigUsuariosEmpresaInfo.Valor_cfg = Me.Valor_cfg
 		End If
 	End If

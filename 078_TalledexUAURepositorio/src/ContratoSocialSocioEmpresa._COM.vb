@@ -2833,77 +2833,49 @@ Public MustInherit Class _ContratoSocialSocioEmpresa
 				objContratoSocialSocioEmpresaInfo.Empresa_csse = Empresa_csse
 				objContratoSocialSocioEmpresaInfo.EmpresaSocia_csse = EmpresaSocia_csse
 				objContratoSocialSocioEmpresaInfo.PorcCota_csse = PorcCota_csse
-				If MyBase.IsColumnNull("ValCota_csse") Then
-					MyBase.SetColumnNull("ValCota_csse")
-				Else
+				If Not MyBase.IsColumnNull("ValCota_csse") Then
 					objContratoSocialSocioEmpresaInfo.ValCota_csse = ValCota_csse
 				End If
 				' VinculoSocietario_csse is read without a null check, while
 				' TipoRelacionamentoSocietario_csse below is copied only when not null.
 				objContratoSocialSocioEmpresaInfo.VinculoSocietario_csse = VinculoSocietario_csse
-				If MyBase.IsColumnNull("Cap_csse") Then
-					MyBase.SetColumnNull("Cap_csse")
-				Else
+				If Not MyBase.IsColumnNull("Cap_csse") Then
 					objContratoSocialSocioEmpresaInfo.Cap_csse = Cap_csse
 				End If
-				If MyBase.IsColumnNull("PorcCotaVotante_csse") Then
-					MyBase.SetColumnNull("PorcCotaVotante_csse")
-				Else
+				If Not MyBase.IsColumnNull("PorcCotaVotante_csse") Then
 					objContratoSocialSocioEmpresaInfo.PorcCotaVotante_csse = PorcCotaVotante_csse
 				End If
-				If MyBase.IsColumnNull("TipoRelacionamentoSocietario_csse") Then
-					MyBase.SetColumnNull("TipoRelacionamentoSocietario_csse")
-				Else
+				If Not MyBase.IsColumnNull("TipoRelacionamentoSocietario_csse") Then
 					objContratoSocialSocioEmpresaInfo.TipoRelacionamentoSocietario_csse = TipoRelacionamentoSocietario_csse
 				End If
-				If MyBase.IsColumnNull("Obra_csse") Then
-					MyBase.SetColumnNull("Obra_csse")
-				Else
+				If Not MyBase.IsColumnNull("Obra_csse") Then
 					objContratoSocialSocioEmpresaInfo.Obra_csse = Obra_csse
 				End If
-				If MyBase.IsColumnNull("CodPesRepLegal_csse") Then
-					MyBase.SetColumnNull("CodPesRepLegal_csse")
-				Else
+				If Not MyBase.IsColumnNull("CodPesRepLegal_csse") Then
 					objContratoSocialSocioEmpresaInfo.CodPesRepLegal_csse = CodPesRepLegal_csse
 				End If
-				If MyBase.IsColumnNull("QualificacaoPesSped_csse") Then
-					MyBase.SetColumnNull("QualificacaoPesSped_csse")
-				Else
+				If Not MyBase.IsColumnNull("QualificacaoPesSped_csse") Then
 					objContratoSocialSocioEmpresaInfo.QualificacaoPesSped_csse = QualificacaoPesSped_csse
 				End If
-				If MyBase.IsColumnNull("ObraInsumo_csse") Then
-					MyBase.SetColumnNull("ObraInsumo_csse")
-				Else
+				If Not MyBase.IsColumnNull("ObraInsumo_csse") Then
 					objContratoSocialSocioEmpresaInfo.ObraInsumo_csse = ObraInsumo_csse
 				End If
-				If MyBase.IsColumnNull("ItemProcesso_csse") Then
-					MyBase.SetColumnNull("ItemProcesso_csse")
-				Else
+				If Not MyBase.IsColumnNull("ItemProcesso_csse") Then
 					objContratoSocialSocioEmpresaInfo.ItemProcesso_csse = ItemProcesso_csse
 				End If
-				If MyBase.IsColumnNull("InsumoPlanejado_csse") Then
-					MyBase.SetColumnNull("InsumoPlanejado_csse")
-				Else
+				If Not MyBase.IsColumnNull("InsumoPlanejado_csse") Then
 					objContratoSocialSocioEmpresaInfo.InsumoPlanejado_csse = InsumoPlanejado_csse
 				End If
-				If MyBase.IsColumnNull("Produto_csse") Then
-					MyBase.SetColumnNull("Produto_csse")
-				Else
+				If Not MyBase.IsColumnNull("Produto_csse") Then
 					objContratoSocialSocioEmpresaInfo.Produto_csse = Produto_csse
 				End If
-				If MyBase.IsColumnNull("Contrato_csse") Then
-					MyBase.SetColumnNull("Contrato_csse")
-				Else
+				If Not MyBase.IsColumnNull("Contrato_csse") Then
 					objContratoSocialSocioEmpresaInfo.Contrato_csse = Contrato_csse
 				End If
-				If MyBase.IsColumnNull("Item_csse") Then
-					MyBase.SetColumnNull("Item_csse")
-				Else
+				If Not MyBase.IsColumnNull("Item_csse") Then
 					objContratoSocialSocioEmpresaInfo.Item_csse = Item_csse
 				End If
-				If MyBase.IsColumnNull("Comp_csse") Then
-					MyBase.SetColumnNull("Comp_csse")
-				Else
+				If Not MyBase.IsColumnNull("Comp_csse") Then
 					objContratoSocialSocioEmpresaInfo.Comp_csse = Comp_csse
 				End If
 			End If

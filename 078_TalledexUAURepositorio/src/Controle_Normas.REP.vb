@@ -1927,69 +1927,47 @@ Public MustInherit Class _ControleNormas
 		' The key is copied without a null check. The other columns are copied only when not null,
 		' so a null column leaves the info property unset.
 		objControleNormasInfo.Num_ContNorma = Me.Num_ContNorma 
-		If Me.IsColumnNull("Codigo_ContNorma") Then
-			Me.SetColumnNull("Codigo_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Codigo_ContNorma") Then
 			objControleNormasInfo.Codigo_ContNorma = Me.Codigo_ContNorma 
 		End If
 
-		If Me.IsColumnNull("Versao_ContNorma") Then
-			Me.SetColumnNull("Versao_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Versao_ContNorma") Then
 			objControleNormasInfo.Versao_ContNorma = Me.Versao_ContNorma 
 		End If
 
-		If Me.IsColumnNull("Titulo_ContNorma") Then
-			Me.SetColumnNull("Titulo_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Titulo_ContNorma") Then
 			objControleNormasInfo.Titulo_ContNorma = Me.Titulo_ContNorma 
 		End If
 
-		If Me.IsColumnNull("Descri_ContNorma") Then
-			Me.SetColumnNull("Descri_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Descri_ContNorma") Then
 			objControleNormasInfo.Descri_ContNorma = Me.Descri_ContNorma 
 		End If
 
-		If Me.IsColumnNull("Origem_ContNorma") Then
-			Me.SetColumnNull("Origem_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Origem_ContNorma") Then
 			objControleNormasInfo.Origem_ContNorma = Me.Origem_ContNorma 
 		End If
 
-		If Me.IsColumnNull("Status_ContNorma") Then
-			Me.SetColumnNull("Status_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Status_ContNorma") Then
 			objControleNormasInfo.Status_ContNorma = Me.Status_ContNorma 
 		End If
 
-		If Me.IsColumnNull("UsrCad_ContNorma") Then
-			Me.SetColumnNull("UsrCad_ContNorma")
-		Else
+		If Not Me.IsColumnNull("UsrCad_ContNorma") Then
 			objControleNormasInfo.UsrCad_ContNorma = Me.UsrCad_ContNorma 
 		End If
 
-		If Me.IsColumnNull("DtCad_ContNorma") Then
-			Me.SetColumnNull("DtCad_ContNorma")
-		Else
+		If Not Me.IsColumnNull("DtCad_ContNorma") Then
 			objControleNormasInfo.DtCad_ContNorma = Me.DtCad_ContNorma 
 		End If
 
-		If Me.IsColumnNull("UsrAlt_ContNorma") Then
-			Me.SetColumnNull("UsrAlt_ContNorma")
-		Else
+		If Not Me.IsColumnNull("UsrAlt_ContNorma") Then
 			objControleNormasInfo.UsrAlt_ContNorma = Me.UsrAlt_ContNorma 
 		End If
 
-		If Me.IsColumnNull("DtAlt_ContNorma") Then
-			Me.SetColumnNull("DtAlt_ContNorma")
-		Else
+		If Not Me.IsColumnNull("DtAlt_ContNorma") Then
 			objControleNormasInfo.DtAlt_ContNorma = Me.DtAlt_ContNorma 
 		End If
 
-		If Me.IsColumnNull("Anexos_ContNorma") Then
-			Me.SetColumnNull("Anexos_ContNorma")
-		Else
+		If Not Me.IsColumnNull("Anexos_ContNorma") Then
 			objControleNormasInfo.Anexos_ContNorma = Me.Anexos_ContNorma 
 		End If
 

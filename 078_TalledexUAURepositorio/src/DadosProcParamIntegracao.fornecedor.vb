@@ -584,19 +584,13 @@ Partial Public MustInherit Class _DadosProcParamIntegracao
             objDadosProcParamIntegracaoInfo.CasaDecPreco_ProcPar = CasaDecPreco_ProcPar
             ' When the column is null, the Info property is left unset instead of receiving a
             ' value.
-            If IsColumnNull("CodDepartamento_ProcPar") Then
-                Me.SetColumnNull("CodDepartamento_ProcPar")
-            Else
+            If Not IsColumnNull("CodDepartamento_ProcPar") Then
                 objDadosProcParamIntegracaoInfo.CodDepartamento_ProcPar = CodDepartamento_ProcPar
             End If
-            If IsColumnNull("Comentario_ProcPar") Then
-                Me.SetColumnNull("Comentario_ProcPar")
-            Else
+            If Not IsColumnNull("Comentario_ProcPar") Then
                 objDadosProcParamIntegracaoInfo.Comentario_ProcPar = Comentario_ProcPar
             End If
-            If IsColumnNull("CodPesNovoBeneficiario_ProcPar") Then
-                Me.SetColumnNull("CodPesNovoBeneficiario_ProcPar")
-            Else
+            If Not IsColumnNull("CodPesNovoBeneficiario_ProcPar") Then
                 objDadosProcParamIntegracaoInfo.CodPesNovoBeneficiario_ProcPar = CodPesNovoBeneficiario_ProcPar
             End If
         End If

@@ -2039,35 +2039,23 @@ End Class
 				objDepositosInfo.Banco_Dep = Me.Banco_Dep
 				objDepositosInfo.Conta_Dep = Me.Conta_Dep
 				' A null column leaves the matching DepositosInfo field at its default.
-				If MyBase.IsColumnNull(ColumnNames.Agencia_Dep) Then
-					MyBase.SetColumnNull(ColumnNames.Agencia_Dep)
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.Agencia_Dep) Then
 					objDepositosInfo.Agencia_Dep = Me.Agencia_Dep
 				End If
-				If MyBase.IsColumnNull(ColumnNames.Data_Dep) Then
-					MyBase.SetColumnNull(ColumnNames.Data_Dep)
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.Data_Dep) Then
 					objDepositosInfo.Data_Dep = Me.Data_Dep
 				End If
-				If MyBase.IsColumnNull(ColumnNames.Valor_Dep) Then
-					MyBase.SetColumnNull(ColumnNames.Valor_Dep)
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.Valor_Dep) Then
 					objDepositosInfo.Valor_Dep = Me.Valor_Dep
 				End If
 				objDepositosInfo.Conciliado_Dep = Me.Conciliado_Dep
-				If MyBase.IsColumnNull(ColumnNames.HistLanc_Dep) Then
-					MyBase.SetColumnNull(ColumnNames.HistLanc_Dep)
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.HistLanc_Dep) Then
 					objDepositosInfo.HistLanc_Dep = Me.HistLanc_Dep
 				End If
-				If MyBase.IsColumnNull(ColumnNames.CategMovFin_Dep) Then
-					MyBase.SetColumnNull(ColumnNames.CategMovFin_Dep)
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.CategMovFin_Dep) Then
 					objDepositosInfo.CategMovFin_Dep = Me.CategMovFin_Dep
 				End If
-				If MyBase.IsColumnNull(ColumnNames.Anexos_Dep) Then
-					MyBase.SetColumnNull(ColumnNames.Anexos_Dep)
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.Anexos_Dep) Then
 					objDepositosInfo.Anexos_Dep = Me.Anexos_Dep
 				End If
 				objDepositosInfo.UsrCad_dep = Me.UsrCad_dep

@@ -868,49 +868,31 @@ Public Overridable	Property s_FornProcPrincipal_DescI() As String
 			objDescItensContratoInfo.Contrato_descI = Contrato_descI
 			objDescItensContratoInfo.Item_descI = Item_descI
 			objDescItensContratoInfo.Cod_DescI = Cod_DescI
-			If Me.IsColumnNull(ColumnNames.Taxa_descI) Then
-				Me.SetColumnNull(ColumnNames.Taxa_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Taxa_descI) Then
 				objDescItensContratoInfo.Taxa_descI = Taxa_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.DtCriacao_descI) Then
-				Me.SetColumnNull(ColumnNames.DtCriacao_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DtCriacao_descI) Then
 				objDescItensContratoInfo.DtCriacao_descI = DtCriacao_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.Venc_descI) Then
-				Me.SetColumnNull(ColumnNames.Venc_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Venc_descI) Then
 				objDescItensContratoInfo.Venc_descI = Venc_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.ItemProc_descI) Then
-				Me.SetColumnNull(ColumnNames.ItemProc_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ItemProc_descI) Then
 				objDescItensContratoInfo.ItemProc_descI = ItemProc_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.Forn_descI) Then
-				Me.SetColumnNull(ColumnNames.Forn_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Forn_descI) Then
 				objDescItensContratoInfo.Forn_descI = Forn_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.CAP_descI) Then
-				Me.SetColumnNull(ColumnNames.CAP_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CAP_descI) Then
 				objDescItensContratoInfo.CAP_descI = CAP_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.Quem_descI) Then
-				Me.SetColumnNull(ColumnNames.Quem_descI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Quem_descI) Then
 				objDescItensContratoInfo.Quem_descI = Quem_descI
 			End If
-			If Me.IsColumnNull(ColumnNames.CodigoCmf_DescI) Then
-				Me.SetColumnNull(ColumnNames.CodigoCmf_DescI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodigoCmf_DescI) Then
 				objDescItensContratoInfo.CodigoCmf_DescI = CodigoCmf_DescI
 			End If
-			If Me.IsColumnNull(ColumnNames.ChqNominal_DescI) Then
-				Me.SetColumnNull(ColumnNames.ChqNominal_DescI)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ChqNominal_DescI) Then
 				objDescItensContratoInfo.ChqNominal_DescI = ChqNominal_DescI
 			End If
 			objDescItensContratoInfo.Valor_DescI = Valor_DescI

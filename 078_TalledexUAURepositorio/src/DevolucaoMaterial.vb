@@ -1931,9 +1931,7 @@ Public Class ColumnNames
             objDevolucaoMaterialInfo.Empresa_devm = Me.Empresa_devm
 
             ' When the column is NULL, the info object's NumNfSai_devm is left unset.
-            If Me.IsColumnNull("NumNfSai_devm") Then
-                MyBase.SetColumnNull("NumNfSai_devm")
-            Else
+            If Not Me.IsColumnNull("NumNfSai_devm") Then
                 objDevolucaoMaterialInfo.NumNfSai_devm = Me.NumNfSai_devm
             End If
 
@@ -1952,9 +1950,7 @@ Public Class ColumnNames
             objDevolucaoMaterialInfo.Excluido_devm = Me.Excluido_devm
 
             ' When the column is NULL, the info object's Obs_devm is left unset.
-            If Me.IsColumnNull("Obs_devm") Then
-                MyBase.SetColumnNull("Obs_devm")
-            Else
+            If Not Me.IsColumnNull("Obs_devm") Then
                 objDevolucaoMaterialInfo.Obs_devm = Me.Obs_devm
             End If
 

@@ -700,9 +700,7 @@ If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 	' A null column leaves the matching info member as it was when the info was
 	' constructed.
-	If Me.IsColumnNull("Iddl_dlc") Then
-		Me.SetColumnNull("Iddl_dlc")
-	Else
+	If Not Me.IsColumnNull("Iddl_dlc") Then
 		info.[Iddl_dlc] = [Iddl_dlc]
 	End If
 
@@ -710,33 +708,23 @@ If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 	info.[Composicao_dlc] = [Composicao_dlc]
 
-	If Me.IsColumnNull("TipoComposicao_dlc") Then
-		Me.SetColumnNull("TipoComposicao_dlc")
-	Else
+	If Not Me.IsColumnNull("TipoComposicao_dlc") Then
 		info.[TipoComposicao_dlc] = [TipoComposicao_dlc]
 	End If
 
-	If Me.IsColumnNull("Descricao_dlc") Then
-		Me.SetColumnNull("Descricao_dlc")
-	Else
+	If Not Me.IsColumnNull("Descricao_dlc") Then
 		info.[Descricao_dlc] = [Descricao_dlc]
 	End If
 
-	If Me.IsColumnNull("EmpresaBanco_dlc") Then
-		Me.SetColumnNull("EmpresaBanco_dlc")
-	Else
+	If Not Me.IsColumnNull("EmpresaBanco_dlc") Then
 		info.[EmpresaBanco_dlc] = [EmpresaBanco_dlc]
 	End If
 
-	If Me.IsColumnNull("Banco_dlc") Then
-		Me.SetColumnNull("Banco_dlc")
-	Else
+	If Not Me.IsColumnNull("Banco_dlc") Then
 		info.[Banco_dlc] = [Banco_dlc]
 	End If
 
-	If Me.IsColumnNull("Conta_dlc") Then
-		Me.SetColumnNull("Conta_dlc")
-	Else
+	If Not Me.IsColumnNull("Conta_dlc") Then
 		info.[Conta_dlc] = [Conta_dlc]
 	End If
 

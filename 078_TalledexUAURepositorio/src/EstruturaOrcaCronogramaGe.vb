@@ -1513,10 +1513,7 @@ End Sub
 			objEstruturaOrcaCronogramaGeInfo.Periodo_eoc = Periodo_eoc
 			objEstruturaOrcaCronogramaGeInfo.Sequencia_eoc = Sequencia_eoc
 			' Qtde_eoc is assigned on the Info only when the column holds a value.
-			If IsColumnNull("Qtde_eoc") Then
-				SetColumnNull("Qtde_eoc")
-
-			Else
+			If Not IsColumnNull("Qtde_eoc") Then
 				objEstruturaOrcaCronogramaGeInfo.Qtde_eoc = Qtde_eoc
 			End If
 			objEstruturaOrcaCronogramaGeInfo.NumGe_eoc = NumGe_eoc

@@ -1708,23 +1708,17 @@ Dim obj as InfoUAUParametroInfo = New InfoUAUParametroInfo()
 		obj.NumIAgd_iconsp = NumIAgd_iconsp
 				
 		' A null column leaves the matching Info property at its default.
-		If (IsColumnNull("Tipo_iconsp")) Then
-			Me.SetColumnNull("Tipo_iconsp")
-		Else		
+		If Not IsColumnNull("Tipo_iconsp") Then
 			obj.Tipo_Ipgr = Tipo_iconsp
 		End If				
 				
 
-		If (IsColumnNull("Descr_iconsp")) Then
-			Me.SetColumnNull("Descr_iconsp")
-		Else		
+		If Not IsColumnNull("Descr_iconsp") Then
 			obj.Descr_Ipgr = Descr_iconsp
 		End If				
 				
 
-		If (IsColumnNull("Valor_iconsp")) Then
-			Me.SetColumnNull("Valor_iconsp")
-		Else		
+		If Not IsColumnNull("Valor_iconsp") Then
 			obj.Valor_Ipgr = Valor_iconsp
 		End If				
 		obj.ConsParam_Ipgr = ConsParam_iconsp

@@ -1024,9 +1024,7 @@ Public MustInherit Class _IntegracaoContabilHCM
 			objIntegracaoContabilHCMInfo.DtInicio_ich = Me.DtInicio_ich
 	
 			' A null end date is left unassigned on the returned info object.
-			If Me.IsColumnNull("DtFim_ich") Then
-				MyBase.SetColumnNull(ColumnNames.DtFim_ich)
-			Else
+			If Not Me.IsColumnNull("DtFim_ich") Then
 				objIntegracaoContabilHCMInfo.DtFim_ich = Me.DtFim_ich
 			End If
 	

@@ -2168,27 +2168,19 @@ Public Function ColumnNamesCOM() AS ItensVendaHistColumnNames
 
             ' A NULL in ValProd_Itvh, QtdeProd_Itvh, Contrato_Itvh or Item_Itvh leaves the
             ' matching Info member unset.
-            If IsColumnNull("ValProd_Itvh") Then
-                Me.SetColumnNull("ValProd_Itvh")
-            Else
+            If Not IsColumnNull("ValProd_Itvh") Then
                 objItensVendaHistInfo.ValProd_Itvh = ValProd_Itvh
             End If
 
-            If IsColumnNull("QtdeProd_Itvh") Then
-                Me.SetColumnNull("QtdeProd_Itvh")
-            Else
+            If Not IsColumnNull("QtdeProd_Itvh") Then
                 objItensVendaHistInfo.QtdeProd_Itvh = QtdeProd_Itvh
             End If
 
-            If IsColumnNull("Contrato_Itvh") Then
-                Me.SetColumnNull("Contrato_Itvh")
-            Else
+            If Not IsColumnNull("Contrato_Itvh") Then
                 objItensVendaHistInfo.Contrato_Itvh = Contrato_Itvh
             End If
 
-            If IsColumnNull("Item_Itvh") Then
-                Me.SetColumnNull("Item_Itvh")
-            Else
+            If Not IsColumnNull("Item_Itvh") Then
                 objItensVendaHistInfo.Item_Itvh = Item_Itvh
             End If
 

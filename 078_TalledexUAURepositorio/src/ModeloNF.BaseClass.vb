@@ -566,14 +566,10 @@ Public MustInherit Class _ModeloNF
 			objModeloNFInfo.DataCad_mnf = Me.DataCad_mnf
 			objModeloNFInfo.AtInat_mnf = Me.AtInat_mnf
 			' When the column is null, the matching info field keeps its default value.
-			If Me.IsColumnNull(ColumnNames.UsrAlt_mnf) Then
-				Me.SetColumnNull (ColumnNames.UsrAlt_mnf)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAlt_mnf) Then
 				objModeloNFInfo.UsrAlt_mnf = Me.UsrAlt_mnf
 			End If
-			If Me.IsColumnNull(ColumnNames.DataAlt_mnf) Then
-				Me.SetColumnNull (ColumnNames.DataAlt_mnf)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_mnf) Then
 				objModeloNFInfo.DataAlt_mnf = Me.DataAlt_mnf
 			End If
 		End If

@@ -1489,15 +1489,11 @@ Public MustInherit Class _ObraConfigPgtoDebito
 				objObraConfigPgtoDebitoInfo.NumForma_ocpd = Me.NumForma_ocpd
 
 				' Carregando itens que podem ser nulos
-				If Me.IsColumnNull(ColumnNames.FormaPgto_ocpd) Then
-					Me.SetColumnNull(ColumnNames.FormaPgto_ocpd)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.FormaPgto_ocpd) Then
 					objObraConfigPgtoDebitoInfo.FormaPgto_ocpd = Me.FormaPgto_ocpd
 				End If
 
-				If Me.IsColumnNull(ColumnNames.TipoPgto_ocpd) Then
-					Me.SetColumnNull(ColumnNames.TipoPgto_ocpd)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.TipoPgto_ocpd) Then
 					objObraConfigPgtoDebitoInfo.TipoPgto_ocpd = Me.TipoPgto_ocpd
 				End If
 

@@ -2131,50 +2131,32 @@ Private _joins As JoinsProxy = Nothing
                ObjResult.Empresa_ofisc = Me.Empresa_ofisc
                ObjResult.Obra_ofisc = Me.Obra_ofisc
                ObjResult.RET_ofisc = Me.RET_ofisc
-               If Me.IsColumnNull("CNPJRET_ofisc") Then
-                   Me.SetColumnNull("CNPJRET_ofisc")
-               Else
+               If Not Me.IsColumnNull("CNPJRET_ofisc") Then
                    ObjResult.CNPJRET_ofisc = Me.CNPJRET_ofisc
                End If
-               If Me.IsColumnNull("NaturezaEmpree_ofisc") Then
-                   Me.SetColumnNull("NaturezaEmpree_ofisc")
-               Else
+               If Not Me.IsColumnNull("NaturezaEmpree_ofisc") Then
                    ObjResult.NaturezaEmpree_ofisc = Me.NaturezaEmpree_ofisc
                End If
-               If Me.IsColumnNull("IdentificadorSCP_ofisc") Then
-                   Me.SetColumnNull("IdentificadorSCP_ofisc")
-               Else
+               If Not Me.IsColumnNull("IdentificadorSCP_ofisc") Then
                    ObjResult.IdentificadorSCP_ofisc = Me.IdentificadorSCP_ofisc
                End If
-               If Me.IsColumnNull("DataInicioRET_ofisc") Then
-                   Me.SetColumnNull("DataInicioRET_ofisc")
-               Else
+               If Not Me.IsColumnNull("DataInicioRET_ofisc") Then
                    ObjResult.DataInicioRET_ofisc = Me.DataInicioRET_ofisc
                End If
-               If Me.IsColumnNull("CalculaRETposHabitese_ofisc") Then
-                   Me.SetColumnNull("CalculaRETposHabitese_ofisc")
-               Else
+               If Not Me.IsColumnNull("CalculaRETposHabitese_ofisc") Then
                    ObjResult.CalculaRETposHabitese_ofisc = Me.CalculaRETposHabitese_ofisc
                End If
                ObjResult.CalculaReceitaPorcProprietario_ofisc = Me.CalculaReceitaPorcProprietario_ofisc
-               If Me.IsColumnNull("MatriculaObraPrefeitura_ofisc") Then
-                   Me.SetColumnNull("MatriculaObraPrefeitura_ofisc")
-               Else
+               If Not Me.IsColumnNull("MatriculaObraPrefeitura_ofisc") Then
                    ObjResult.MatriculaObraPrefeitura_ofisc = Me.MatriculaObraPrefeitura_ofisc
                End If
-               If Me.IsColumnNull("IndicadorObra_ofisc") Then
-                   Me.SetColumnNull("IndicadorObra_ofisc")
-               Else
+               If Not Me.IsColumnNull("IndicadorObra_ofisc") Then
                    ObjResult.IndicadorObra_ofisc = Me.IndicadorObra_ofisc
                End If
-               If Me.IsColumnNull("CodPesTomPrest_ofisc") Then
-                   Me.SetColumnNull("CodPesTomPrest_ofisc")
-               Else
+               If Not Me.IsColumnNull("CodPesTomPrest_ofisc") Then
                    ObjResult.CodPesTomPrest_ofisc = Me.CodPesTomPrest_ofisc
                End If
-               If Me.IsColumnNull("CNOTomPrest_ofisc") Then
-                   Me.SetColumnNull("CNOTomPrest_ofisc")
-               Else
+               If Not Me.IsColumnNull("CNOTomPrest_ofisc") Then
                    ObjResult.CNOTomPrest_ofisc = Me.CNOTomPrest_ofisc
                End If
            End If

@@ -1746,23 +1746,17 @@ Public MustInherit Class _OcorrenciaVinculo
             objOcorrenciaVinculoInfo.NumDoc_ocv = Me.NumDoc_ocv
             ' For a null nullable column, the info property is left unassigned, so it keeps
             ' whatever default OcorrenciaVinculoInfo gives it.
-            If IsColumnNull("Obs_ocv") Then
-                MyBase.SetColumnNull("Obs_ocv")
-            Else
+            If Not IsColumnNull("Obs_ocv") Then
                 objOcorrenciaVinculoInfo.Obs_ocv = Me.Obs_ocv
             End If
             objOcorrenciaVinculoInfo.UsrCad_ocv = Me.UsrCad_ocv
             objOcorrenciaVinculoInfo.DataCad_ocv = Me.DataCad_ocv
             objOcorrenciaVinculoInfo.Status_ocv = Me.Status_ocv
-            If IsColumnNull("NumVtwf_ocv") Then
-                MyBase.SetColumnNull("NumVtwf_ocv")
-            Else
+            If Not IsColumnNull("NumVtwf_ocv") Then
                 objOcorrenciaVinculoInfo.NumVtwf_ocv = Me.NumVtwf_ocv
             End If
             objOcorrenciaVinculoInfo.NumOco_ocv = Me.NumOco_ocv
-            If IsColumnNull("Empresa_ocv") Then
-                MyBase.SetColumnNull("Empresa_ocv")
-            Else
+            If Not IsColumnNull("Empresa_ocv") Then
                 objOcorrenciaVinculoInfo.Empresa_ocv = Me.Empresa_ocv
             End If
         End If

@@ -1103,18 +1103,14 @@ Public MustInherit Class _OrcaPlanPendenciaSinc
 			objOrcaPlanPendenciaSincInfo.StatusPend_opps = Me.StatusPend_opps
 			' When DescPendencia_opps is null, the info field is left at its default rather than
 			' copied.
-			If Me.IsColumnNull(ColumnNames.DescPendencia_opps) Then
-				Me.SetColumnNull(ColumnNames.DescPendencia_opps)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DescPendencia_opps) Then
 				objOrcaPlanPendenciaSincInfo.DescPendencia_opps = Me.DescPendencia_opps
 			End If
 
 			objOrcaPlanPendenciaSincInfo.DataAlt_opps = Me.DataAlt_opps
 			objOrcaPlanPendenciaSincInfo.UsrAlt_opps = Me.UsrAlt_opps
 			' When NumCio_opps is null, the info field is left at its default rather than copied.
-			If Me.IsColumnNull(ColumnNames.NumCio_opps) Then
-				Me.SetColumnNull(ColumnNames.NumCio_opps)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumCio_opps) Then
 				objOrcaPlanPendenciaSincInfo.NumCio_opps = Me.NumCio_opps
 			End If
 

@@ -232,21 +232,15 @@ Partial Public Class _PlanVen
                objPlanVenInfo.Prod_plv = Me.Prod_plv            	
                objPlanVenInfo.Contrato_plv = Me.Contrato_plv            
            
-			If MyBase.IsColumnNull(ColumnNames.Qdade_plv) Then
-				MyBase.SetColumnNull(ColumnNames.Qdade_plv)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Qdade_plv) Then
 				objPlanVenInfo.Qdade_plv = Me.Qdade_plv
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.Dini_plv) Then
-				MyBase.SetColumnNull(ColumnNames.Dini_plv)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Dini_plv) Then
 				objPlanVenInfo.Dini_plv = Me.Dini_plv
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.Dfim_plv) Then
-				MyBase.SetColumnNull(ColumnNames.Dfim_plv)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Dfim_plv) Then
 				objPlanVenInfo.Dfim_plv = Me.Dfim_plv
 			End If
 

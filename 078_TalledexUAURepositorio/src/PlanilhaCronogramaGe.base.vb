@@ -1446,9 +1446,7 @@ Public MustInherit Class _PlanilhaCronogramaGe
             objPlanilhaCronogramaGeInfo.Item_plm = Me.Item_plm
             objPlanilhaCronogramaGeInfo.Periodo_plm = Me.Periodo_plm
             ' When Qtde_plm is null, the info's Qtde_plm is not assigned and keeps its default.
-            If Me.IsColumnNull(ColumnNames.Qtde_plm) Then
-                Me.SetColumnNull(ColumnNames.Qtde_plm)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Qtde_plm) Then
                 objPlanilhaCronogramaGeInfo.Qtde_plm = Me.Qtde_plm
             End If
             objPlanilhaCronogramaGeInfo.NumGe_plm = Me.NumGe_plm

@@ -555,19 +555,13 @@ If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 	objProvDescCalcReajusteInfo.CodProvDesc_PDCReaj = Me.CodProvDesc_PDCReaj
 	objProvDescCalcReajusteInfo.NumCapRH_PDCReaj = Me.NumCapRH_PDCReaj
 	objProvDescCalcReajusteInfo.DataFolha_PDCReaj = Me.DataFolha_PDCReaj
-	If Me.IsColumnNull("Valor_PDCReaj") Then
-		Me.SetColumnNull("Valor_PDCReaj")
-	Else
+	If Not Me.IsColumnNull("Valor_PDCReaj") Then
 		objProvDescCalcReajusteInfo.Valor_PDCReaj = Me.Valor_PDCReaj			
 	End If
-	If Me.IsColumnNull("Qtde_PDCReaj") Then
-		Me.SetColumnNull("Qtde_PDCReaj")
-	Else
+	If Not Me.IsColumnNull("Qtde_PDCReaj") Then
 		objProvDescCalcReajusteInfo.Qtde_PDCReaj = Me.Qtde_PDCReaj			
 	End If
-	If Me.IsColumnNull("CodESocial_PDCReaj") Then
-		Me.SetColumnNull("CodESocial_PDCReaj")
-	Else
+	If Not Me.IsColumnNull("CodESocial_PDCReaj") Then
 		objProvDescCalcReajusteInfo.CodESocial_PDCReaj = Me.CodESocial_PDCReaj			
 	End If
 End If

@@ -1115,89 +1115,55 @@ Public Function GetInfoData() As QualificacaoFornecedorInfo
 		objQualificacaoFornecedorInfo.CodPes_Quali = CodPes_Quali
 		' A null column is left unassigned on the returned info. Only non-null values are copied
 		' across.
-		If MyBase.IsColumnNull( ColumnNames.Quali_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.Quali_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.Quali_Quali ) Then
 			objQualificacaoFornecedorInfo.Quali_Quali = Quali_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.DtQuali_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.DtQuali_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.DtQuali_Quali ) Then
 			objQualificacaoFornecedorInfo.DtQuali_Quali = DtQuali_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.Resultado_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.Resultado_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.Resultado_Quali ) Then
 			objQualificacaoFornecedorInfo.Resultado_Quali = Resultado_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.ComResal_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.ComResal_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.ComResal_Quali ) Then
 			objQualificacaoFornecedorInfo.ComResal_Quali = ComResal_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.SisQuali_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.SisQuali_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.SisQuali_Quali ) Then
 			objQualificacaoFornecedorInfo.SisQuali_Quali = SisQuali_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.Visita_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.Visita_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.Visita_Quali ) Then
 			objQualificacaoFornecedorInfo.Visita_Quali = Visita_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.NotaVisita_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.NotaVisita_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.NotaVisita_Quali ) Then
 			objQualificacaoFornecedorInfo.NotaVisita_Quali = NotaVisita_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.Verificar_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.Verificar_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.Verificar_Quali ) Then
 			objQualificacaoFornecedorInfo.Verificar_Quali = Verificar_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.NotaVerificar_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.NotaVerificar_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.NotaVerificar_Quali ) Then
 			objQualificacaoFornecedorInfo.NotaVerificar_Quali = NotaVerificar_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.Entrevista_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.Entrevista_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.Entrevista_Quali ) Then
 			objQualificacaoFornecedorInfo.Entrevista_Quali = Entrevista_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.NotaEntrevista_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.NotaEntrevista_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.NotaEntrevista_Quali ) Then
 			objQualificacaoFornecedorInfo.NotaEntrevista_Quali = NotaEntrevista_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.Outros_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.Outros_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.Outros_Quali ) Then
 			objQualificacaoFornecedorInfo.Outros_Quali = Outros_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.NotaOutros_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.NotaOutros_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.NotaOutros_Quali ) Then
 			objQualificacaoFornecedorInfo.NotaOutros_Quali = NotaOutros_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.UsrCad_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.UsrCad_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.UsrCad_Quali ) Then
 			objQualificacaoFornecedorInfo.UsrCad_Quali = UsrCad_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.DtCad_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.DtCad_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.DtCad_Quali ) Then
 			objQualificacaoFornecedorInfo.DtCad_Quali = DtCad_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.UsrAlt_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.UsrAlt_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.UsrAlt_Quali ) Then
 			objQualificacaoFornecedorInfo.UsrAlt_Quali = UsrAlt_Quali
 		End If
-		If MyBase.IsColumnNull( ColumnNames.DtAlt_Quali ) Then
-			MyBase.SetColumnNull(ColumnNames.DtAlt_Quali)
-		Else
+		If Not MyBase.IsColumnNull( ColumnNames.DtAlt_Quali ) Then
 			objQualificacaoFornecedorInfo.DtAlt_Quali = DtAlt_Quali
 		End If
 		objQualificacaoFornecedorInfo.Emp_Quali = Emp_Quali

@@ -969,14 +969,10 @@ Public MustInherit Class _EstruturaPlanTotal
 			objInfo.CodItem_ept = Me.CodItem_ept
 			objInfo.Tipo_ept = Me.Tipo_ept
 			' A null Qtde_ept or Anexos_ept leaves the matching field of objInfo unset.
-			If MyBase.IsColumnNull(ColumnNames.Qtde_ept) Then
-				MyBase.SetColumnNull(ColumnNames.Qtde_ept)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Qtde_ept) Then
 				objInfo.Qtde_ept = Me.Qtde_ept
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Anexos_ept) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_ept)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_ept) Then
 				objInfo.Anexos_ept = Me.Anexos_ept
 			End If
 		End If

@@ -885,21 +885,15 @@ Protected Overrides Function GetIdentityField() As String
    				objSolicitacaoCaixaObraInfo.DtVencimento_SolCx = DtVencimento_SolCx 
    				' A NULL nullable column is not copied, so the Info field keeps its default
    				' value rather than becoming NULL.
-   				If Me.IsColumnNull(ColumnNames.Observacao_SolCx) Then
-                       Me.SetColumnNull(ColumnNames.Observacao_SolCx)
-                   Else    	
+   				If Not Me.IsColumnNull(ColumnNames.Observacao_SolCx) Then
        				objSolicitacaoCaixaObraInfo.Observacao_SolCx = Observacao_SolCx
        			End If
-   				If Me.IsColumnNull(ColumnNames.Anexos_SolCx) Then
-                       Me.SetColumnNull(ColumnNames.Anexos_SolCx)
-                   Else    	
+   				If Not Me.IsColumnNull(ColumnNames.Anexos_SolCx) Then
        				objSolicitacaoCaixaObraInfo.Anexos_SolCx = Anexos_SolCx
        			End If
    				objSolicitacaoCaixaObraInfo.DtAlteracao_SolCx = DtAlteracao_SolCx 
    				objSolicitacaoCaixaObraInfo.UsuarioAlteracao_SolCx = UsuarioAlteracao_SolCx 
-   				If Me.IsColumnNull(ColumnNames.Reembolso_SolCx) Then
-                       Me.SetColumnNull(ColumnNames.Reembolso_SolCx)
-                   Else    	
+   				If Not Me.IsColumnNull(ColumnNames.Reembolso_SolCx) Then
        				objSolicitacaoCaixaObraInfo.Reembolso_SolCx = Reembolso_SolCx
        			End If
            End If

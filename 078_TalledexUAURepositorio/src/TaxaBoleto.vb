@@ -831,33 +831,23 @@ Public MustInherit Class _TaxaBoleto
             ' When a nullable column is null, the matching info field is not assigned and keeps
             ' its default. Callers cannot tell a stored null from a default by reading the info
             ' object.
-            If Me.IsColumnNull("Banco_Txb") Then
-                Me.SetColumnNull("Banco_Txb")
-            Else
+            If Not Me.IsColumnNull("Banco_Txb") Then
                 objTaxaBoletoInfo.Banco_Txb = Me.Banco_Txb
             End If
 			objTaxaBoletoInfo.TipoPrc_Txb = Me.TipoPrc_Txb
-            If Me.IsColumnNull("ValTaxa_Txb") Then
-                Me.SetColumnNull("ValTaxa_Txb")
-            Else
+            If Not Me.IsColumnNull("ValTaxa_Txb") Then
                 objTaxaBoletoInfo.ValTaxa_Txb = Me.ValTaxa_Txb
             End If
 			objTaxaBoletoInfo.UsrCad_Txb = Me.UsrCad_Txb
 			objTaxaBoletoInfo.NumParcGerPrc_Txb = Me.NumParcGerPrc_Txb
 			objTaxaBoletoInfo.NumParcPrc_Txb = Me.NumParcPrc_Txb
-            If Me.IsColumnNull("SeuNum_Txb") Then
-                Me.SetColumnNull("SeuNum_Txb")
-            Else
+            If Not Me.IsColumnNull("SeuNum_Txb") Then
                 objTaxaBoletoInfo.SeuNum_Txb = Me.SeuNum_Txb
             End If
-            If Me.IsColumnNull("DataCad_Txb") Then
-                Me.SetColumnNull("DataCad_Txb")
-            Else
+            If Not Me.IsColumnNull("DataCad_Txb") Then
                 objTaxaBoletoInfo.DataCad_Txb = Me.DataCad_Txb
             End If
-            If Me.IsColumnNull("Anexos_Txb") Then
-                Me.SetColumnNull("Anexos_Txb")
-            Else
+            If Not Me.IsColumnNull("Anexos_Txb") Then
                 objTaxaBoletoInfo.Anexos_Txb = Me.Anexos_Txb
             End If
 

@@ -1551,14 +1551,10 @@ Public Function GetInfoData() As TerceirosRHInfo
         objTerceirosRHInfo.CodTerc_TerRh = Me.CodTerc_TerRh
         objTerceirosRHInfo.EmpRh_TerRh = Me.EmpRh_TerRh
         objTerceirosRHInfo.Desc_TerRh = Me.Desc_TerRh
-        If Me.IsColumnNull("Percentual_TerRh") Then
-            Me.SetColumnNull("Percentual_TerRh")
-        Else
+        If Not Me.IsColumnNull("Percentual_TerRh") Then
             objTerceirosRHInfo.Percentual_TerRh = Me.Percentual_TerRh
         End If
-        If Me.IsColumnNull("ProcJudTer_TerRh") Then
-            Me.SetColumnNull("ProcJudTer_TerRh")
-        Else
+        If Not Me.IsColumnNull("ProcJudTer_TerRh") Then
             objTerceirosRHInfo.ProcJudTer_TerRh = Me.ProcJudTer_TerRh
         End If
         objTerceirosRHInfo.DtAlt_TerRh = Me.DtAlt_TerRh

@@ -1329,9 +1329,7 @@ End Class
 			objInfo.Anuncio_uanu = Me.Anuncio_uanu
 			objInfo.TipoContrato_uanu = Me.TipoContrato_uanu
 
-			if Me.IsColumnNull("NumCim_uanu") Then
-				Me.SetColumnNull("NumCim_uanu")
-			Else
+			If Not Me.IsColumnNull("NumCim_uanu") Then
 				objInfo.NumCim_uanu = Me.NumCim_uanu
 			End If
 		

@@ -2352,31 +2352,21 @@ Public MustInherit Class _Abastecimento
 			objAbastecimentoInfo.ValorUnt_Abas = Me.ValorUnt_Abas
 			' When a nullable column is null, the matching info field is left at its default
 			' and is not assigned.
-			If Me.IsColumnNull("CodOperador_Abas") Then
-				Me.SetColumnNull("CodOperador_Abas")
-			Else
+			If Not Me.IsColumnNull("CodOperador_Abas") Then
 				objAbastecimentoInfo.CodOperador_Abas = Me.CodOperador_Abas
 			End If
-			If Me.IsColumnNull("CodForn_Abas") Then
-				Me.SetColumnNull("CodForn_Abas")
-			Else
+			If Not Me.IsColumnNull("CodForn_Abas") Then
 				objAbastecimentoInfo.CodForn_Abas = Me.CodForn_Abas
 			End If
 			objAbastecimentoInfo.DataCad_Abas = Me.DataCad_Abas
-			If Me.IsColumnNull("DataAlt_Abas") Then
-				Me.SetColumnNull("DataAlt_Abas")
-			Else
+			If Not Me.IsColumnNull("DataAlt_Abas") Then
 				objAbastecimentoInfo.DataAlt_Abas = Me.DataAlt_Abas
 			End If
 			objAbastecimentoInfo.UsrCad_Abas = Me.UsrCad_Abas
-			If Me.IsColumnNull("UsrAlt_Abas") Then
-				Me.SetColumnNull("UsrAlt_Abas")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_Abas") Then
 				objAbastecimentoInfo.UsrAlt_Abas = Me.UsrAlt_Abas
 			End If
-			If Me.IsColumnNull("Anexo_Abas") Then
-				Me.SetColumnNull("Anexo_Abas")
-			Else
+			If Not Me.IsColumnNull("Anexo_Abas") Then
 				objAbastecimentoInfo.Anexo_Abas = Me.Anexo_Abas
 			End If
 			objAbastecimentoInfo.CodTComb_Abas = Me.CodTComb_Abas

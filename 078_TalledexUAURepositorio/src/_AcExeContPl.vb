@@ -658,23 +658,17 @@ Public MustInherit Class _AcExeContPl
             objAcExeContPlInfo.CodAec_AcPl = CodAec_AcPl
             ' For the nullable columns the info's property is left unassigned when the row value
             ' is null.
-            If MyBase.IsColumnNull("PlMes_AcPl") Then
-                MyBase.SetColumnNull("PlMes_AcPl")
-            Else
+            If Not MyBase.IsColumnNull("PlMes_AcPl") Then
                 objAcExeContPlInfo.PlMes_AcPl = PlMes_AcPl
             End If
             objAcExeContPlInfo.Prod_AcPl = Prod_AcPl
             objAcExeContPlInfo.ContratoPl_AcPl = ContratoPl_AcPl
             objAcExeContPlInfo.Item_AcPl = Item_AcPl
             objAcExeContPlInfo.Servico_AcPl = Servico_AcPl
-            If MyBase.IsColumnNull("SequenciaPl_AcPl") Then
-                MyBase.SetColumnNull("SequenciaPl_AcPl")
-            Else
+            If Not MyBase.IsColumnNull("SequenciaPl_AcPl") Then
                 objAcExeContPlInfo.SequenciaPl_AcPl = SequenciaPl_AcPl
             End If
-            If MyBase.IsColumnNull("NumPer_AcPl") Then
-                MyBase.SetColumnNull("NumPer_AcPl")
-            Else
+            If Not MyBase.IsColumnNull("NumPer_AcPl") Then
                 objAcExeContPlInfo.NumPer_AcPl = NumPer_AcPl
             End If
         End If

@@ -2001,46 +2001,30 @@ Public MustInherit Class _AcServico
 			objAcServicoInfo.Data_acs = Me.Data_acs
 			' Nullable columns are copied only when they hold a value, so a null leaves that field
 			' unassigned on the returned info.
-			if me.IsColumnNull("Qtde_acs")  Then
-					Me.SetColumnNull("Qtde_acs")
-			else
+			If Not me.IsColumnNull("Qtde_acs") Then
 				objAcServicoInfo.Qtde_acs = Me.Qtde_acs
 			End If
-			if me.IsColumnNull("Quem_acs")  Then
-					Me.SetColumnNull("Quem_acs")
-			else
+			If Not me.IsColumnNull("Quem_acs") Then
 				objAcServicoInfo.Quem_acs = Me.Quem_acs
 			End If
 			objAcServicoInfo.Num_acs = Me.Num_acs
-			if me.IsColumnNull("Anexos_acs")  Then
-					Me.SetColumnNull("Anexos_acs")
-			else
+			If Not me.IsColumnNull("Anexos_acs") Then
 				objAcServicoInfo.Anexos_acs = Me.Anexos_acs
 			End If
-			if me.IsColumnNull("ContratoServ_acs")  Then
-					Me.SetColumnNull("ContratoServ_acs")
-			else
+			If Not me.IsColumnNull("ContratoServ_acs") Then
 				objAcServicoInfo.ContratoServ_acs = Me.ContratoServ_acs
 			End If
-			if me.IsColumnNull("CodAcExeCont_acs")  Then
-					Me.SetColumnNull("CodAcExeCont_acs")
-			else
+			If Not me.IsColumnNull("CodAcExeCont_acs") Then
 				objAcServicoInfo.CodAcExeCont_acs = Me.CodAcExeCont_acs
 			End If
-			if me.IsColumnNull("NumLotProd_acs")  Then
-					Me.SetColumnNull("NumLotProd_acs")
-			else
+			If Not me.IsColumnNull("NumLotProd_acs") Then
 				objAcServicoInfo.NumLotProd_acs = Me.NumLotProd_acs
 			End If
-			if me.IsColumnNull("NumPer_acs")  Then
-					Me.SetColumnNull("NumPer_acs")
-			else
+			If Not me.IsColumnNull("NumPer_acs") Then
 				objAcServicoInfo.NumPer_acs = Me.NumPer_acs
 			End If
 			objAcServicoInfo.Retrabalho_acs = Me.Retrabalho_acs
-			if me.IsColumnNull("CodExternoInteg_acs")  Then
-					Me.SetColumnNull("CodExternoInteg_acs")
-			else
+			If Not me.IsColumnNull("CodExternoInteg_acs") Then
 				objAcServicoInfo.CodExternoInteg_acs = Me.CodExternoInteg_acs
 			End If
 		End If

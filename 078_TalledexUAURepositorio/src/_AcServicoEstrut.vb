@@ -1044,39 +1044,25 @@ End Function
 			objAcServicoEstrutInfo.Qtde_acest = Me.Qtde_acest
 			' These literals must equal the ColumnNames constants. The rest of the class uses the
 			' constants.
-			If Me.IsColumnNull("Anexos_acest") Then
-				Me.SetColumnNull("Anexos_acest")
-			Else
+			If Not Me.IsColumnNull("Anexos_acest") Then
 				objAcServicoEstrutInfo.Anexos_acest = Me.Anexos_acest
 			End If
-			If Me.IsColumnNull("ContratoServ_acest") Then
-				Me.SetColumnNull("ContratoServ_acest")
-			Else
+			If Not Me.IsColumnNull("ContratoServ_acest") Then
 				objAcServicoEstrutInfo.ContratoServ_acest = Me.ContratoServ_acest
 			End If
-			If Me.IsColumnNull("CodAcExeCont_acest") Then
-				Me.SetColumnNull("CodAcExeCont_acest")
-			Else
+			If Not Me.IsColumnNull("CodAcExeCont_acest") Then
 				objAcServicoEstrutInfo.CodAcExeCont_acest = Me.CodAcExeCont_acest
 			End If
-			If Me.IsColumnNull("NumTar_acest") Then
-				Me.SetColumnNull("NumTar_acest")
-			Else
+			If Not Me.IsColumnNull("NumTar_acest") Then
 				objAcServicoEstrutInfo.NumTar_acest = Me.NumTar_acest
 			End If
-			If Me.IsColumnNull("SequenciaTar_acest") Then
-				Me.SetColumnNull("SequenciaTar_acest")
-			Else
+			If Not Me.IsColumnNull("SequenciaTar_acest") Then
 				objAcServicoEstrutInfo.SequenciaTar_acest = Me.SequenciaTar_acest
 			End If
-			If Me.IsColumnNull("NumTarFunc_AcEst") Then
-				Me.SetColumnNull("NumTarFunc_AcEst")
-			Else
+			If Not Me.IsColumnNull("NumTarFunc_AcEst") Then
 				objAcServicoEstrutInfo.NumTarFunc_AcEst = Me.NumTarFunc_AcEst
 			End If
-			If Me.IsColumnNull("CodExternoInteg_acest") Then
-				Me.SetColumnNull("CodExternoInteg_acest")
-			Else
+			If Not Me.IsColumnNull("CodExternoInteg_acest") Then
 				objAcServicoEstrutInfo.CodExternoInteg_acest = Me.CodExternoInteg_acest
 			End If
 		End If

@@ -1467,15 +1467,11 @@ End Sub
     
         ' When Qtde_acsg or Quem_acsg is null, the matching Info property is left unset
         ' instead of receiving a value.
-        If (Me.IsColumnNull("Qtde_acsg")) Then
-            Me.SetColumnNull("Qtde_acsg")
-        Else
+        If Not Me.IsColumnNull("Qtde_acsg") Then
                 objAcServicoGeInfo.Qtde_acsg = Me.Qtde_acsg
         End If    
     
-        If (Me.IsColumnNull("Quem_acsg")) Then
-            Me.SetColumnNull("Quem_acsg")
-        Else
+        If Not Me.IsColumnNull("Quem_acsg") Then
                 objAcServicoGeInfo.Quem_acsg = Me.Quem_acsg
         End If    
     

@@ -1843,46 +1843,31 @@ Public MustInherit Class _AcompContratoVenda
             objAcompContratoVendaInfo.NumContrato_acv = Me.NumContrato_acv
             objAcompContratoVendaInfo.NumAcomp_acv = Me.NumAcomp_acv
             objAcompContratoVendaInfo.DataAcomp_acv = Me.DataAcomp_acv
-            ' When a column is null, the info property is left unassigned. The SetColumnNull call
-            ' acts on this entity, not on the info object.
-            If Me.IsColumnNull("DataAcompFim_acv") = True Then
-                Me.SetColumnNull("DataAcompFim_acv")
-            Else
+            ' When a column is null, the info property is left unassigned.
+            If Not Me.IsColumnNull("DataAcompFim_acv") Then
                 objAcompContratoVendaInfo.DataAcompFim_acv = Me.DataAcompFim_acv
             End If
             objAcompContratoVendaInfo.UsrAcomp_acv = Me.UsrAcomp_acv
             objAcompContratoVendaInfo.Aprovado_acv = Me.Aprovado_acv
-            If Me.IsColumnNull("ObsEntrega_acv") = True Then
-                Me.SetColumnNull("ObsEntrega_acv")
-            Else
+            If Not Me.IsColumnNull("ObsEntrega_acv") Then
                 objAcompContratoVendaInfo.ObsEntrega_acv = Me.ObsEntrega_acv
             End If
-            If Me.IsColumnNull("Placa_acv") = True Then
-                Me.SetColumnNull("Placa_acv")
-            Else
+            If Not Me.IsColumnNull("Placa_acv") Then
                 objAcompContratoVendaInfo.Placa_acv = Me.Placa_acv
             End If
-            If Me.IsColumnNull("RespPes_acv") = True Then
-                Me.SetColumnNull("RespPes_acv")
-            Else
+            If Not Me.IsColumnNull("RespPes_acv") Then
                 objAcompContratoVendaInfo.RespPes_acv = Me.RespPes_acv
             End If
-            If Me.IsColumnNull("UfPlaca_acv") = True Then
-                Me.SetColumnNull("UfPlaca_acv")
-            Else
+            If Not Me.IsColumnNull("UfPlaca_acv") Then
                 objAcompContratoVendaInfo.UfPlaca_acv = Me.UfPlaca_acv
             End If
-            If Me.IsColumnNull("MotoristaPes_acv") = True Then
-                Me.SetColumnNull("MotoristaPes_acv")
-            Else
+            If Not Me.IsColumnNull("MotoristaPes_acv") Then
                 objAcompContratoVendaInfo.MotoristaPes_acv = Me.MotoristaPes_acv
             End If
             ' ObraVenda_acv is copied with no null check, as are the key columns, DataAcomp_acv,
             ' UsrAcomp_acv and Aprovado_acv.
             objAcompContratoVendaInfo.ObraVenda_acv = Me.ObraVenda_acv
-            If Me.IsColumnNull("MunicipioAcomp_acv") = True Then
-                Me.SetColumnNull("MunicipioAcomp_acv")
-            Else
+            If Not Me.IsColumnNull("MunicipioAcomp_acv") Then
                 objAcompContratoVendaInfo.MunicipioAcomp_acv = Me.MunicipioAcomp_acv
             End If
         End If

@@ -1181,19 +1181,13 @@ Public MustInherit Class _AcompExeOrcamento
 			objAcompExeOrcamentoInfo.CodAcomp_AcOrc = Me.CodAcomp_AcOrc	
 			objAcompExeOrcamentoInfo.Item_AcOrc = Me.Item_AcOrc	
 			objAcompExeOrcamentoInfo.Servico_AcOrc = Me.Servico_AcOrc	
-			If Me.IsColumnNull(ColumnNames.MesPl_AcOrc) Then
-				Me.SetColumnNull(ColumnNames.MesPl_AcOrc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.MesPl_AcOrc) Then
 				objAcompExeOrcamentoInfo.MesPl_AcOrc = Me.MesPl_AcOrc
 			End If
-			If Me.IsColumnNull(ColumnNames.NumOrca_AcOrc) Then
-				Me.SetColumnNull(ColumnNames.NumOrca_AcOrc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumOrca_AcOrc) Then
 				objAcompExeOrcamentoInfo.NumOrca_AcOrc = Me.NumOrca_AcOrc
 			End If
-			If Me.IsColumnNull(ColumnNames.NumPas_AcOrc) Then
-				Me.SetColumnNull(ColumnNames.NumPas_AcOrc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumPas_AcOrc) Then
 				objAcompExeOrcamentoInfo.NumPas_AcOrc = Me.NumPas_AcOrc
 			End If
 		End If

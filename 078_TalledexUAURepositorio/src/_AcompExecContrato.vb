@@ -3160,83 +3160,52 @@ End Property
             objInfo.Empresa_aec = Me.Empresa_aec
             objInfo.Contrato_aec = Me.Contrato_aec
             objInfo.Cod_aec = Me.Cod_aec
-            ' For a null column, the info field is left unassigned. SetColumnNull here targets
-            ' this entity's own column, which is already null.
-            If Me.IsColumnNull("Item_aec") Then
-                Me.SetColumnNull("Item_aec")
-            Else
+            ' For a null column, the info field is left unassigned.
+            If Not Me.IsColumnNull("Item_aec") Then
                 objInfo.Item_aec = Me.Item_aec
             End If
-            If Me.IsColumnNull("Serv_aec") Then
-                Me.SetColumnNull("Serv_aec")
-            Else
+            If Not Me.IsColumnNull("Serv_aec") Then
                 objInfo.Serv_aec = Me.Serv_aec
             End If
-            If Me.IsColumnNull("Sequencia_aec") Then
-                Me.SetColumnNull("Sequencia_aec")
-            Else
+            If Not Me.IsColumnNull("Sequencia_aec") Then
                 objInfo.Sequencia_aec = Me.Sequencia_aec
             End If
-            If Me.IsColumnNull("CodItem_aec") Then
-                Me.SetColumnNull("CodItem_aec")
-            Else
+            If Not Me.IsColumnNull("CodItem_aec") Then
                 objInfo.CodItem_aec = Me.CodItem_aec
             End If
-            If Me.IsColumnNull("Qtde_aec") Then
-                Me.SetColumnNull("Qtde_aec")
-            Else
+            If Not Me.IsColumnNull("Qtde_aec") Then
                 objInfo.Qtde_aec = Me.Qtde_aec
             End If
-            If Me.IsColumnNull("Porc_aec") Then
-                Me.SetColumnNull("Porc_aec")
-            Else
+            If Not Me.IsColumnNull("Porc_aec") Then
                 objInfo.Porc_aec = Me.Porc_aec
             End If
-            If Me.IsColumnNull("DtCriacao_aec") Then
-                Me.SetColumnNull("DtCriacao_aec")
-            Else
+            If Not Me.IsColumnNull("DtCriacao_aec") Then
                 objInfo.DtCriacao_aec = Me.DtCriacao_aec
             End If
-            If Me.IsColumnNull("DtInicio_aec") Then
-                Me.SetColumnNull("DtInicio_aec")
-            Else
+            If Not Me.IsColumnNull("DtInicio_aec") Then
                 objInfo.DtInicio_aec = Me.DtInicio_aec
             End If
-            If Me.IsColumnNull("DtFim_aec") Then
-                Me.SetColumnNull("DtFim_aec")
-            Else
+            If Not Me.IsColumnNull("DtFim_aec") Then
                 objInfo.DtFim_aec = Me.DtFim_aec
             End If
-            If Me.IsColumnNull("Etapa_aec") Then
-                Me.SetColumnNull("Etapa_aec")
-            Else
+            If Not Me.IsColumnNull("Etapa_aec") Then
                 objInfo.Etapa_aec = Me.Etapa_aec
             End If
-            If Me.IsColumnNull("Obs_aec") Then
-                Me.SetColumnNull("Obs_aec")
-            Else
+            If Not Me.IsColumnNull("Obs_aec") Then
                 objInfo.Obs_aec = Me.Obs_aec
             End If
-            If Me.IsColumnNull("Status_aec") Then
-                Me.SetColumnNull("Status_aec")
-            Else
+            If Not Me.IsColumnNull("Status_aec") Then
                 objInfo.Status_aec = Me.Status_aec
             End If
             ' Usuario_aec is copied without a null check, matching AddNew.
             objInfo.Usuario_aec = Me.Usuario_aec
-            If Me.IsColumnNull("CodMed_aec") Then
-                Me.SetColumnNull("CodMed_aec")
-            Else
+            If Not Me.IsColumnNull("CodMed_aec") Then
                 objInfo.CodMed_aec = Me.CodMed_aec
             End If
-            If Me.IsColumnNull("Anexos_aec") Then
-                Me.SetColumnNull("Anexos_aec")
-            Else
+            If Not Me.IsColumnNull("Anexos_aec") Then
                 objInfo.Anexos_aec = Me.Anexos_aec
             End If
-            If Me.IsColumnNull("CodGeral_aec") Then
-                Me.SetColumnNull("CodGeral_aec")
-            Else
+            If Not Me.IsColumnNull("CodGeral_aec") Then
                 objInfo.CodGeral_aec = Me.CodGeral_aec
             End If
 

@@ -1044,57 +1044,38 @@ Public MustInherit Class _AcordoCorporativo
             objAcordoCorporativoInfo.DataInicio_ac = DataInicio_ac
             objAcordoCorporativoInfo.DataTermino_ac = DataTermino_ac
             objAcordoCorporativoInfo.UFEntrega_ac = UFEntrega_ac
-            ' For a NULL column, the info property is left at its default. SetColumnNull here acts
-            ' on this entity's current row, not on the info object.
-            If Me.IsColumnNull("ValorMinPedCIF_ac") Then
-                Me.SetColumnNull("ValorMinPedCIF_ac")
-            Else
+            ' For a NULL column, the info property is left at its default.
+            If Not Me.IsColumnNull("ValorMinPedCIF_ac") Then
                 objAcordoCorporativoInfo.ValorMinPedCIF_ac = ValorMinPedCIF_ac
             End If
             objAcordoCorporativoInfo.DiasPagamento_ac = DiasPagamento_ac
             objAcordoCorporativoInfo.RegraDiasPgto_ac = RegraDiasPgto_ac
-            If Me.IsColumnNull("Contato_ac") Then
-                Me.SetColumnNull("Contato_ac")
-            Else
+            If Not Me.IsColumnNull("Contato_ac") Then
                 objAcordoCorporativoInfo.Contato_ac = Contato_ac
             End If
-            If Me.IsColumnNull("Email_ac") Then
-                Me.SetColumnNull("Email_ac")
-            Else
+            If Not Me.IsColumnNull("Email_ac") Then
                 objAcordoCorporativoInfo.Email_ac = Email_ac
             End If
             objAcordoCorporativoInfo.AtInat_ac = AtInat_ac
             objAcordoCorporativoInfo.UsrCad_ac = UsrCad_ac
             objAcordoCorporativoInfo.DataCad_ac = DataCad_ac
             objAcordoCorporativoInfo.Confirmado_ac = Confirmado_ac
-            If Me.IsColumnNull("CodServFrete_ac") Then
-                Me.SetColumnNull("CodServFrete_ac")
-            Else
+            If Not Me.IsColumnNull("CodServFrete_ac") Then
                 objAcordoCorporativoInfo.CodServFrete_ac = CodServFrete_ac
             End If
-            If Me.IsColumnNull("Anexos_ac") Then
-                Me.SetColumnNull("Anexos_ac")
-            Else
+            If Not Me.IsColumnNull("Anexos_ac") Then
                 objAcordoCorporativoInfo.Anexos_ac = Anexos_ac
             End If
-            If Me.IsColumnNull("ControlaEst_ac") Then
-                Me.SetColumnNull("ControlaEst_ac")
-            Else
+            If Not Me.IsColumnNull("ControlaEst_ac") Then
                 objAcordoCorporativoInfo.ControlaEst_ac = ControlaEst_ac
             End If
-            If Me.IsColumnNull("AcompEntrega_ac") Then
-                Me.SetColumnNull("AcompEntrega_ac")
-            Else
+            If Not Me.IsColumnNull("AcompEntrega_ac") Then
                 objAcordoCorporativoInfo.AcompEntrega_ac = AcompEntrega_ac
             End If
-            If Me.IsColumnNull("ValorMinPedFOB_ac") Then
-                Me.SetColumnNull("ValorMinPedFOB_ac")
-            Else
+            If Not Me.IsColumnNull("ValorMinPedFOB_ac") Then
                 objAcordoCorporativoInfo.ValorMinPedFOB_ac = ValorMinPedFOB_ac
             End If
-            If Me.IsColumnNull("Objeto_ac") Then
-                Me.SetColumnNull("Objeto_ac")
-            Else
+            If Not Me.IsColumnNull("Objeto_ac") Then
                 objAcordoCorporativoInfo.Objeto_ac = Objeto_ac
             End If
             objAcordoCorporativoInfo.TipoAcordo_ac = TipoAcordo_ac

@@ -975,51 +975,33 @@ Public MustInherit Class _AcordoCorporativoInsumos
             objAcordoCorporativoInsumosInfo.DiasEntrega_aci = Me.DiasEntrega_aci
             ' For null columns the info field is not assigned and keeps its default. The caller
             ' can see the null only through the info object's own null tracking.
-            If MyBase.IsColumnNull("QtdeMinima_aci") Then
-                MyBase.SetColumnNull("QtdeMinima_aci")
-            Else
+            If Not MyBase.IsColumnNull("QtdeMinima_aci") Then
                 objAcordoCorporativoInsumosInfo.QtdeMinima_aci = Me.QtdeMinima_aci
             End If
             objAcordoCorporativoInsumosInfo.TipoFrete_aci = Me.TipoFrete_aci
-            If MyBase.IsColumnNull("Observacao_aci") Then
-                MyBase.SetColumnNull("Observacao_aci")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_aci") Then
                 objAcordoCorporativoInsumosInfo.Observacao_aci = Me.Observacao_aci
             End If
             objAcordoCorporativoInsumosInfo.Unid_aci = Me.Unid_aci
-            If MyBase.IsColumnNull("Multiplo_aci") Then
-                MyBase.SetColumnNull("Multiplo_aci")
-            Else
+            If Not MyBase.IsColumnNull("Multiplo_aci") Then
                 objAcordoCorporativoInsumosInfo.Multiplo_aci = Me.Multiplo_aci
             End If
-            If MyBase.IsColumnNull("PorcIPI_aci") Then
-                MyBase.SetColumnNull("PorcIPI_aci")
-            Else
+            If Not MyBase.IsColumnNull("PorcIPI_aci") Then
                 objAcordoCorporativoInsumosInfo.PorcIPI_aci = Me.PorcIPI_aci
             End If
-            If MyBase.IsColumnNull("ValorIPI_aci") Then
-                MyBase.SetColumnNull("ValorIPI_aci")
-            Else
+            If Not MyBase.IsColumnNull("ValorIPI_aci") Then
                 objAcordoCorporativoInsumosInfo.ValorIPI_aci = Me.ValorIPI_aci
             End If
-            If MyBase.IsColumnNull("PorcICMS_aci") Then
-                MyBase.SetColumnNull("PorcICMS_aci")
-            Else
+            If Not MyBase.IsColumnNull("PorcICMS_aci") Then
                 objAcordoCorporativoInsumosInfo.PorcICMS_aci = Me.PorcICMS_aci
             End If
-            If MyBase.IsColumnNull("ValorICMS_aci") Then
-                MyBase.SetColumnNull("ValorICMS_aci")
-            Else
+            If Not MyBase.IsColumnNull("ValorICMS_aci") Then
                 objAcordoCorporativoInsumosInfo.ValorICMS_aci = Me.ValorICMS_aci
             End If
-            If MyBase.IsColumnNull("PorcDifICMS_aci") Then
-                MyBase.SetColumnNull("PorcDifICMS_aci")
-            Else
+            If Not MyBase.IsColumnNull("PorcDifICMS_aci") Then
                 objAcordoCorporativoInsumosInfo.PorcDifICMS_aci = Me.PorcDifICMS_aci
             End If
-            If MyBase.IsColumnNull("ValorDifICMS_aci") Then
-                MyBase.SetColumnNull("ValorDifICMS_aci")
-            Else
+            If Not MyBase.IsColumnNull("ValorDifICMS_aci") Then
                 objAcordoCorporativoInsumosInfo.ValorDifICMS_aci = Me.ValorDifICMS_aci
             End If
         End If

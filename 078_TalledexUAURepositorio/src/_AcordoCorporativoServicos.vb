@@ -1931,21 +1931,15 @@ Public MustInherit Class _AcordoCorporativoServicos
           objAcordoCorporativoServicosInfo.DiasEntrega_acs = DiasEntrega_acs
           ' Nullable columns are copied only when not null, so the info keeps its own default for
           ' a null column.
-          If Me.IsColumnNull("QtdeMinima_acs") Then
-            SetColumnNull("QtdeMinima_acs")
-          Else 
+          If Not Me.IsColumnNull("QtdeMinima_acs") Then
             objAcordoCorporativoServicosInfo.QtdeMinima_acs = QtdeMinima_acs
           End If
           objAcordoCorporativoServicosInfo.TipoFrete_acs = TipoFrete_acs
-          If Me.IsColumnNull("Observacao_acs") Then
-            SetColumnNull("Observacao_acs")
-          Else 
+          If Not Me.IsColumnNull("Observacao_acs") Then
             objAcordoCorporativoServicosInfo.Observacao_acs = Observacao_acs
           End If
           objAcordoCorporativoServicosInfo.Unid_acs = Unid_acs
-          If Me.IsColumnNull("Multiplo_acs") Then
-            SetColumnNull("Multiplo_acs")
-          Else 
+          If Not Me.IsColumnNull("Multiplo_acs") Then
             objAcordoCorporativoServicosInfo.Multiplo_acs = Multiplo_acs
           End If
         End If

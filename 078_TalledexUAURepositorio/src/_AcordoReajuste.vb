@@ -730,22 +730,16 @@ Public MustInherit Class _AcordoReajuste
             ' A null optional column leaves the matching info field at its default instead of
             ' reading it. The column names here are string literals and must match
             ' ColumnNames.
-            If MyBase.IsColumnNull("DataEfetiva_Reaj") Then
-                Me.SetColumnNull("DataEfetiva_Reaj")
-            Else
+            If Not MyBase.IsColumnNull("DataEfetiva_Reaj") Then
                 objAcordoReajusteInfo.DataEfetiva_Reaj = Me.DataEfetiva_Reaj
             End If
             objAcordoReajusteInfo.Descricao_Reaj = Me.Descricao_Reaj
-            If MyBase.IsColumnNull("Anexos_Reaj") Then
-                Me.SetColumnNull("Anexos_Reaj")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_Reaj") Then
                 objAcordoReajusteInfo.Anexos_Reaj = Me.Anexos_Reaj
             End If
             objAcordoReajusteInfo.UsrCad_Reaj = Me.UsrCad_Reaj
             objAcordoReajusteInfo.DataCad_Reaj = Me.DataCad_Reaj
-            If MyBase.IsColumnNull("CodPesSind_Reaj") Then
-                Me.SetColumnNull("CodPesSind_Reaj")
-            Else
+            If Not MyBase.IsColumnNull("CodPesSind_Reaj") Then
                 objAcordoReajusteInfo.CodPesSind_Reaj = Me.CodPesSind_Reaj
             End If
         End If

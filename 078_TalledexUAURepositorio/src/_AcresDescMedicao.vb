@@ -1294,15 +1294,11 @@ Public MustInherit Class _AcresDescMedicao
             objAcresDescMedicaoInfo.Modo_Acd = Modo_Acd
             objAcresDescMedicaoInfo.Valor_Acd = Valor_Acd
 
-            If MyBase.IsColumnNull(ColumnNames.NumProcFilho_Acd) Then
-                MyBase.SetColumnNull(ColumnNames.NumProcFilho_Acd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumProcFilho_Acd) Then
                 objAcresDescMedicaoInfo.NumProcFilho_Acd = NumProcFilho_Acd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.NumParcFilho_Acd) Then
-                MyBase.SetColumnNull(ColumnNames.NumParcFilho_Acd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumParcFilho_Acd) Then
                 objAcresDescMedicaoInfo.NumParcFilho_Acd = NumParcFilho_Acd
             End If
         End If

@@ -2026,15 +2026,11 @@ Private Sub ValidaDados(ByVal objAcrescDescProcEstornoCustoInfo As AcrescDescPro
         
         ' A null Modo_adest or Descricao_adest is not copied, so objInfo keeps its own default
         ' for that column.
-        If Me.IsColumnNull("Modo_adest") = True Then
-            Me.SetColumnNull("Modo_adest")
-        Else
+        If Not Me.IsColumnNull("Modo_adest") Then
             objInfo.Modo_adest = Me.Modo_adest
         End If
             
-        If Me.IsColumnNull("Descricao_adest") = True Then
-            Me.SetColumnNull("Descricao_adest")
-        Else
+        If Not Me.IsColumnNull("Descricao_adest") Then
             objInfo.Descricao_adest = Me.Descricao_adest
         End If
             

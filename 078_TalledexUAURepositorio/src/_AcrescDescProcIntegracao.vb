@@ -777,20 +777,14 @@ Public MustInherit Class _AcrescDescProcIntegracao
             objAcrescDescProcIntegracaoInfo.Tipo_acd = Tipo_acd
             ' A null column is left unset on the returned object, so the caller can test for it
             ' with IsColumnNull instead of getting an empty string.
-            If (MyBase.IsColumnNull("Descricao_acd")) Then
-                MyBase.SetColumnNull("Descricao_acd")
-            Else
+            If Not MyBase.IsColumnNull("Descricao_acd") Then
                 objAcrescDescProcIntegracaoInfo.Descricao_acd = Descricao_acd
             End If
             objAcrescDescProcIntegracaoInfo.Valor_acd = Valor_acd
-            If (MyBase.IsColumnNull("Cap_acd")) Then
-                MyBase.SetColumnNull("Cap_acd")
-            Else
+            If Not MyBase.IsColumnNull("Cap_acd") Then
                 objAcrescDescProcIntegracaoInfo.Cap_acd = Cap_acd
             End If
-            If (MyBase.IsColumnNull("HistLanc_acd")) Then
-                MyBase.SetColumnNull("HistLanc_acd")
-            Else
+            If Not MyBase.IsColumnNull("HistLanc_acd") Then
                 objAcrescDescProcIntegracaoInfo.HistLanc_acd = HistLanc_acd
             End If
 

@@ -1786,44 +1786,28 @@ Public MustInherit Class _AcrescDesc_Proc
             objAcrescDesc_ProcInfo.Tipo_acd = Me.Tipo_acd
             ' A null optional column leaves the matching info property unset, so it keeps its
             ' default.
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Modo_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.Modo_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Modo_acd) Then
                 objAcrescDesc_ProcInfo.Modo_acd = Me.Modo_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Descricao_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.Descricao_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Descricao_acd) Then
                 objAcrescDesc_ProcInfo.Descricao_acd = Me.Descricao_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Valor_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.Valor_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Valor_acd) Then
                 objAcrescDesc_ProcInfo.Valor_acd = Me.Valor_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Data_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.Data_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Data_acd) Then
                 objAcrescDesc_ProcInfo.Data_acd = Me.Data_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Cap_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.Cap_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Cap_acd) Then
                 objAcrescDesc_ProcInfo.Cap_acd = Me.Cap_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumProcFilho_Acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.NumProcFilho_Acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumProcFilho_Acd) Then
                 objAcrescDesc_ProcInfo.NumProcFilho_Acd = Me.NumProcFilho_Acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumParcFilho_Acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.NumParcFilho_Acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumParcFilho_Acd) Then
                 objAcrescDesc_ProcInfo.NumParcFilho_Acd = Me.NumParcFilho_Acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.ObraFilho_Acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.ObraFilho_Acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.ObraFilho_Acd) Then
                 objAcrescDesc_ProcInfo.ObraFilho_Acd = Me.ObraFilho_Acd
             End If
             ' UsrCAd_Acd, ModoOrigem_Acd and DAtaCad_Acd are read without a null check, as is
@@ -1831,35 +1815,23 @@ Public MustInherit Class _AcrescDesc_Proc
             objAcrescDesc_ProcInfo.UsrCAd_Acd = Me.UsrCAd_Acd
             objAcrescDesc_ProcInfo.ModoOrigem_Acd = Me.ModoOrigem_Acd
             objAcrescDesc_ProcInfo.DAtaCad_Acd = Me.DAtaCad_Acd
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Anexos_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.Anexos_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.Anexos_acd) Then
                 objAcrescDesc_ProcInfo.Anexos_acd = Me.Anexos_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.HistLanc_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.HistLanc_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.HistLanc_acd) Then
                 objAcrescDesc_ProcInfo.HistLanc_acd = Me.HistLanc_acd
             End If
             objAcrescDesc_ProcInfo.TipoAcrescDesc_acd = Me.TipoAcrescDesc_acd
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.DescCompensacao_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.DescCompensacao_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.DescCompensacao_acd) Then
                 objAcrescDesc_ProcInfo.DescCompensacao_acd = Me.DescCompensacao_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumDev_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.NumDev_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumDev_acd) Then
                 objAcrescDesc_ProcInfo.NumDev_acd = Me.NumDev_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumEdm_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.NumEdm_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.NumEdm_acd) Then
                 objAcrescDesc_ProcInfo.NumEdm_acd = Me.NumEdm_acd
             End If
-            If MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.CalcDesc_acd) Then
-                MyBase.SetColumnNull(_AcrescDesc_Proc.ColumnNames.CalcDesc_acd)
-            Else
+            If Not MyBase.IsColumnNull(_AcrescDesc_Proc.ColumnNames.CalcDesc_acd) Then
                 objAcrescDesc_ProcInfo.CalcDesc_acd = Me.CalcDesc_acd
             End If
         End If

@@ -2580,15 +2580,11 @@ Public MustInherit Class _AdContSi
 			objAdContSiInfo.PLMes_AdSi = Me.PLMes_AdSi 
 			objAdContSiInfo.NumContrato_AdSi = Me.NumContrato_AdSi 
 			objAdContSiInfo.NumAd_AdSi = Me.NumAd_AdSi 
-			If Me.IsColumnNull("Preco_AdSi") Then 
-				Me.SetColumnNull("Preco_AdSi")
-			Else
+			If Not Me.IsColumnNull("Preco_AdSi") Then
 				objAdContSiInfo.Preco_AdSi = Me.Preco_AdSi
 			End If
 
-			If Me.IsColumnNull("ItemCont_AdSi") Then 
-				Me.SetColumnNull("ItemCont_AdSi")
-			Else
+			If Not Me.IsColumnNull("ItemCont_AdSi") Then
 				objAdContSiInfo.ItemCont_AdSi = Me.ItemCont_AdSi
 			End If
 

@@ -2601,9 +2601,7 @@ Public MustInherit Class _AdContSiMed
 			objAdContSiMedInfo.NumAdContSi_AdSiMed = NumAdContSi_AdSiMed
 			objAdContSiMedInfo.NumAdiantVinc_AdSiMed = NumAdiantVinc_AdSiMed
 
-			If Me.IsColumnNull("ValorExcedente_AdSiMed") Then
-				Me.SetColumnNull("ValorExcedente_AdSiMed")
-			Else
+			If Not Me.IsColumnNull("ValorExcedente_AdSiMed") Then
 				objAdContSiMedInfo.ValorExcedente_AdSiMed = ValorExcedente_AdSiMed
 			End If
 

@@ -1938,9 +1938,7 @@ End Class
 			objAdiantamentoComissaoInfo.EmpresaProcPar_adc = EmpresaProcPar_adc
 			objAdiantamentoComissaoInfo.ObraProcParc_adc = ObraProcParc_adc
 			' When the column is null, the info field is not assigned and keeps its default value.
-			If Me.IsColumnNull(ColumnNames.NumProcPar_adc) Then
-				MyBase.SetColumnNull(ColumnNames.NumProcPar_adc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumProcPar_adc) Then
 				objAdiantamentoComissaoInfo.NumProcPar_adc = NumProcPar_adc
 			End If
 			objAdiantamentoComissaoInfo.CodPes_adc = CodPes_adc
@@ -1949,9 +1947,7 @@ End Class
 			objAdiantamentoComissaoInfo.Data_adc = Data_adc
 			objAdiantamentoComissaoInfo.UsrCad_adc = UsrCad_adc
 			objAdiantamentoComissaoInfo.DataCad_adc = DataCad_adc
-			If Me.IsColumnNull(ColumnNames.NumVen_adc) Then
-				MyBase.SetColumnNull(ColumnNames.NumVen_adc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumVen_adc) Then
 				objAdiantamentoComissaoInfo.NumVen_adc = NumVen_adc
 			End If
 

@@ -1986,9 +1986,7 @@ Public MustInherit Class _AdiantamentoContrato
             
             ' When NumProc_AdCont is NULL, nothing is assigned to theInfo, so its NumProc_AdCont
             ' stays at the default of a new AdiantamentoContratoInfo.
-            If MyBase.IsColumnNull("NumProc_AdCont")  Then
-                MyBase.SetColumnNull("NumProc_AdCont") 
-            Else
+            If Not MyBase.IsColumnNull("NumProc_AdCont") Then
                 theInfo.NumProc_AdCont = Me.NumProc_AdCont 
             End If
             theInfo.Valor_AdCont = Me.Valor_AdCont 
@@ -1996,9 +1994,7 @@ Public MustInherit Class _AdiantamentoContrato
             theInfo.UsrCad_AdCont = Me.UsrCad_AdCont 
             
             ' When NumCot_AdCont is NULL it is likewise left unassigned on theInfo.
-            If MyBase.IsColumnNull("NumCot_AdCont")  Then
-                MyBase.SetColumnNull("NumCot_AdCont") 
-            Else
+            If Not MyBase.IsColumnNull("NumCot_AdCont") Then
                 theInfo.NumCot_AdCont = Me.NumCot_AdCont 
             End If
             theInfo.CalcDesc_AdCont = Me.CalcDesc_AdCont 

@@ -320,9 +320,7 @@ Partial Public MustInherit Class _AdiantamentoQuinz
             objInfo.ValorIrrf_AdQ = Me.ValorIrrf_AdQ
             ' Columns that are null in the row are not copied. The matching field of the data
             ' object keeps its default.
-            If Me.IsColumnNull("CodProvDesc_AdQ") Then
-                Me.SetColumnNull("CodProvDesc_AdQ")
-            Else
+            If Not Me.IsColumnNull("CodProvDesc_AdQ") Then
                 objInfo.CodProvDesc_AdQ = Me.CodProvDesc_AdQ
             End If
 
@@ -334,21 +332,15 @@ Partial Public MustInherit Class _AdiantamentoQuinz
             objInfo.ValorAdicional_AdQ = Me.ValorAdicional_AdQ
             objInfo.UsrCad_AdQ = Me.UsrCad_AdQ
             objInfo.DataCad_AdQ = Me.DataCad_AdQ
-            If Me.IsColumnNull("NumProc_AdQ") Then
-                Me.SetColumnNull("NumProc_AdQ")
-            Else
+            If Not Me.IsColumnNull("NumProc_AdQ") Then
                 objInfo.NumProc_AdQ = Me.NumProc_AdQ
             End If
 
-            If Me.IsColumnNull("ObraProc_AdQ") Then
-                Me.SetColumnNull("ObraProc_AdQ")
-            Else
+            If Not Me.IsColumnNull("ObraProc_AdQ") Then
                 objInfo.ObraProc_AdQ = Me.ObraProc_AdQ
             End If
 
-            If Me.IsColumnNull("EmpresaProc_AdQ") Then
-                Me.SetColumnNull("EmpresaProc_AdQ")
-            Else
+            If Not Me.IsColumnNull("EmpresaProc_AdQ") Then
                 objInfo.EmpresaProc_AdQ = Me.EmpresaProc_AdQ
             End If
 
@@ -357,58 +349,40 @@ Partial Public MustInherit Class _AdiantamentoQuinz
             objInfo.ValBruto_AdQ = Me.ValBruto_AdQ
             objInfo.ValTribIrrf_AdQ = Me.ValTribIrrf_AdQ
             objInfo.PorcAliqIrrf_AdQ = Me.PorcAliqIrrf_AdQ
-            If Me.IsColumnNull("DataPgto_AdQ") Then
-                Me.SetColumnNull("DataPgto_AdQ")
-            Else
+            If Not Me.IsColumnNull("DataPgto_AdQ") Then
                 objInfo.DataPgto_AdQ = Me.DataPgto_AdQ
             End If
 
-            If Me.IsColumnNull("CAP_AdQ") Then
-                Me.SetColumnNull("CAP_AdQ")
-            Else
+            If Not Me.IsColumnNull("CAP_AdQ") Then
                 objInfo.CAP_AdQ = Me.CAP_AdQ
             End If
 
             objInfo.DataPrevistaPgto_AdQ = Me.DataPrevistaPgto_AdQ
-            If Me.IsColumnNull("ValSalBase_AdQ") Then
-                Me.SetColumnNull("ValSalBase_AdQ")
-            Else
+            If Not Me.IsColumnNull("ValSalBase_AdQ") Then
                 objInfo.ValSalBase_AdQ = Me.ValSalBase_AdQ
             End If
 
-            If Me.IsColumnNull("CodCargo_AdQ") Then
-                Me.SetColumnNull("CodCargo_AdQ")
-            Else
+            If Not Me.IsColumnNull("CodCargo_AdQ") Then
                 objInfo.CodCargo_AdQ = Me.CodCargo_AdQ
             End If
 
-            If Me.IsColumnNull("NumFunc_AdQ") Then
-                Me.SetColumnNull("NumFunc_AdQ")
-            Else
+            If Not Me.IsColumnNull("NumFunc_AdQ") Then
                 objInfo.NumFunc_AdQ = Me.NumFunc_AdQ
             End If
 
-            If Me.IsColumnNull("CodDep_AdQ") Then
-                Me.SetColumnNull("CodDep_AdQ")
-            Else
+            If Not Me.IsColumnNull("CodDep_AdQ") Then
                 objInfo.CodDep_AdQ = Me.CodDep_AdQ
             End If
 
-            If Me.IsColumnNull("BaseBrutaIRRF_AdQ") Then
-                Me.SetColumnNull("BaseBrutaIRRF_AdQ")
-            Else
+            If Not Me.IsColumnNull("BaseBrutaIRRF_AdQ") Then
                 objInfo.BaseBrutaIRRF_AdQ = Me.BaseBrutaIRRF_AdQ
             End If
 
-            If Me.IsColumnNull("VlrDedIRRFDependente_AdQ") Then
-                Me.SetColumnNull("VlrDedIRRFDependente_AdQ")
-            Else
+            If Not Me.IsColumnNull("VlrDedIRRFDependente_AdQ") Then
                 objInfo.VlrDedIRRFDependente_AdQ = Me.VlrDedIRRFDependente_AdQ
             End If
 
-            If Me.IsColumnNull("IndicaCalculoIRRF_AdQ") Then
-                Me.SetColumnNull("IndicaCalculoIRRF_AdQ")
-            Else
+            If Not Me.IsColumnNull("IndicaCalculoIRRF_AdQ") Then
                 objInfo.IndicaCalculoIRRF_AdQ = Me.IndicaCalculoIRRF_AdQ
             End If
 

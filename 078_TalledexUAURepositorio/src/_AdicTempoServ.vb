@@ -1366,23 +1366,17 @@ Public MustInherit Class _AdicTempoServ
 								
 			' A null optional column leaves the matching info field as a new AdicTempoServInfo
 			' holds it.
-			If Me.IsColumnNull("UsrAlt_AdT") Then
-				MyBase.SetColumnNull("UsrAlt_AdT")			
-			Else
+			If Not Me.IsColumnNull("UsrAlt_AdT") Then
 				objAdicTempoServInfo.UsrAlt_AdT = Me.UsrAlt_AdT	
 			End If
 								
 			objAdicTempoServInfo.DataCad_AdT = Me.DataCad_AdT
 								
-			If Me.IsColumnNull("DataAlt_AdT") Then
-				MyBase.SetColumnNull("DataAlt_AdT")			
-			Else
+			If Not Me.IsColumnNull("DataAlt_AdT") Then
 				objAdicTempoServInfo.DataAlt_AdT = Me.DataAlt_AdT	
 			End If
 								
-			If Me.IsColumnNull("Anexos_AdT") Then
-				MyBase.SetColumnNull("Anexos_AdT")			
-			Else
+			If Not Me.IsColumnNull("Anexos_AdT") Then
 				objAdicTempoServInfo.Anexos_AdT = Me.Anexos_AdT	
 			End If
 								

@@ -1901,36 +1901,24 @@ End Sub
 		objAditivoContratoInfo.Contrato_Aditivo = Me.Contrato_Aditivo
 		objAditivoContratoInfo.Num_Aditivo = Me.Num_Aditivo
 		' Null optional columns leave the matching info field at its default.
-		If Me.IsColumnNull("Obs_Aditivo")Then
-			Me.SetColumnNull("Obs_Aditivo")
-		Else
+		If Not Me.IsColumnNull("Obs_Aditivo") Then
 			objAditivoContratoInfo.Obs_Aditivo = Me.Obs_Aditivo
 		End If
 		objAditivoContratoInfo.Status_Aditivo = Me.Status_Aditivo
 		objAditivoContratoInfo.UsrAlt_Aditivo = Me.UsrAlt_Aditivo
-		If Me.IsColumnNull("DataAlt_Aditivo")Then
-			Me.SetColumnNull("DataAlt_Aditivo")
-		Else
+		If Not Me.IsColumnNull("DataAlt_Aditivo") Then
 			objAditivoContratoInfo.DataAlt_Aditivo = Me.DataAlt_Aditivo
 		End If
-		If Me.IsColumnNull("UsrAprovou_Aditivo")Then
-			Me.SetColumnNull("UsrAprovou_Aditivo")
-		Else
+		If Not Me.IsColumnNull("UsrAprovou_Aditivo") Then
 			objAditivoContratoInfo.UsrAprovou_Aditivo = Me.UsrAprovou_Aditivo
 		End If
-		If Me.IsColumnNull("DataAprovou_Aditivo")Then
-			Me.SetColumnNull("DataAprovou_Aditivo")
-		Else
+		If Not Me.IsColumnNull("DataAprovou_Aditivo") Then
 			objAditivoContratoInfo.DataAprovou_Aditivo = Me.DataAprovou_Aditivo
 		End If
-		If Me.IsColumnNull("Anexos_Aditivo")Then
-			Me.SetColumnNull("Anexos_Aditivo")
-		Else
+		If Not Me.IsColumnNull("Anexos_Aditivo") Then
 			objAditivoContratoInfo.Anexos_Aditivo = Me.Anexos_Aditivo
 		End If
-		If Me.IsColumnNull("ValorContrato_Aditivo")Then
-			Me.SetColumnNull("ValorContrato_Aditivo")
-		Else
+		If Not Me.IsColumnNull("ValorContrato_Aditivo") Then
 			objAditivoContratoInfo.ValorContrato_Aditivo = Me.ValorContrato_Aditivo
 		End If
 		' DataCad_Aditivo and UsrAlt_Aditivo are copied without a null check, just as AddNew

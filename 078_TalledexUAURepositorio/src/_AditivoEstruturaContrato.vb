@@ -2156,27 +2156,19 @@ Public MustInherit Class _AditivoEstruturaContrato
 			objAditivoEstruturaContratoInfo.Sequencia_AdEst = Me.Sequencia_AdEst
 			' Tipo, CodItem, Qtde and StatusItem are copied only when not null. On a null column,
 			' the returned object keeps its default for that field.
-			If Me.IsColumnNull("Tipo_AdEst") Then
-				Me.SetColumnNull("Tipo_AdEst")
-			Else
+			If Not Me.IsColumnNull("Tipo_AdEst") Then
 				objAditivoEstruturaContratoInfo.Tipo_AdEst = Me.Tipo_AdEst
 			End If
-			If Me.IsColumnNull("CodItem_AdEst") Then
-				Me.SetColumnNull("CodItem_AdEst")
-			Else
+			If Not Me.IsColumnNull("CodItem_AdEst") Then
 				objAditivoEstruturaContratoInfo.CodItem_AdEst = Me.CodItem_AdEst
 			End If
-			If Me.IsColumnNull("Qtde_AdEst") Then
-				Me.SetColumnNull("Qtde_AdEst")
-			Else
+			If Not Me.IsColumnNull("Qtde_AdEst") Then
 				objAditivoEstruturaContratoInfo.Qtde_AdEst = Me.Qtde_AdEst
 			End If
 			' Item_AdEst and QtdeMedida_AdEst are read without a null check.
 			objAditivoEstruturaContratoInfo.Item_AdEst = Me.Item_AdEst
 			objAditivoEstruturaContratoInfo.QtdeMedida_AdEst = Me.QtdeMedida_AdEst
-			If Me.IsColumnNull("StatusItem_AdEst") Then
-				Me.SetColumnNull("StatusItem_AdEst")
-			Else
+			If Not Me.IsColumnNull("StatusItem_AdEst") Then
 				objAditivoEstruturaContratoInfo.StatusItem_AdEst = Me.StatusItem_AdEst
 			End If
 		End If

@@ -2139,21 +2139,15 @@ Public MustInherit Class _AditivoItensContrato
 			objAditivoItensContratoInfo.Item_ItensAd = Me.Item_ItensAd
 			' For ItemCont, NumPla and StatusItem, a null column leaves the info's field
 			' unassigned rather than reading it through the typed getter.
-			If Me.IsColumnNull(ColumnNames.ItemCont_ItensAd) Then
-				Me.SetColumnNull(ColumnNames.ItemCont_ItensAd)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ItemCont_ItensAd) Then
 				objAditivoItensContratoInfo.ItemCont_ItensAd = Me.ItemCont_ItensAd
 			End If
 			objAditivoItensContratoInfo.QtdeMedida_ItensAd = Me.QtdeMedida_ItensAd
 			objAditivoItensContratoInfo.TotalMedido_ItensAd = Me.TotalMedido_ItensAd
-			If Me.IsColumnNull(ColumnNames.NumPla_ItensAd) Then
-				Me.SetColumnNull(ColumnNames.NumPla_ItensAd)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumPla_ItensAd) Then
 				objAditivoItensContratoInfo.NumPla_ItensAd = Me.NumPla_ItensAd
 			End If
-			If Me.IsColumnNull(ColumnNames.StatusItem_ItensAd) Then
-				Me.SetColumnNull(ColumnNames.StatusItem_ItensAd)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.StatusItem_ItensAd) Then
 				objAditivoItensContratoInfo.StatusItem_ItensAd = Me.StatusItem_ItensAd
 			End If
 		End If	

@@ -1497,34 +1497,22 @@ Public MustInherit Class _Adquirentes
             MimEntity.DataCad_adq = Me.DataCad_adq
             MimEntity.UsrCad_adq = Me.UsrCad_adq
             MimEntity.AtInat_adq = Me.AtInat_adq
-            If Me.IsColumnNull("CAPAluguel_adq") Then
-                Me.SetColumnNull("CAPAluguel_adq")
-            Else
+            If Not Me.IsColumnNull("CAPAluguel_adq") Then
                 MimEntity.CAPAluguel_adq = Me.CAPAluguel_adq
             End If
-            If Me.IsColumnNull("CodCategFinanAluguel_adq") Then
-                Me.SetColumnNull("CodCategFinanAluguel_adq")
-            Else
+            If Not Me.IsColumnNull("CodCategFinanAluguel_adq") Then
                 MimEntity.CodCategFinanAluguel_adq = Me.CodCategFinanAluguel_adq
             End If
-            If Me.IsColumnNull("CodCategFinanDep_adq") Then
-                Me.SetColumnNull("CodCategFinanDep_adq")
-            Else
+            If Not Me.IsColumnNull("CodCategFinanDep_adq") Then
                 MimEntity.CodCategFinanDep_adq = Me.CodCategFinanDep_adq
             End If
-            If Me.IsColumnNull("CAPAjustes_adq") Then
-                Me.SetColumnNull("CAPAjustes_adq")
-            Else
+            If Not Me.IsColumnNull("CAPAjustes_adq") Then
                 MimEntity.CAPAjustes_adq = Me.CAPAjustes_adq
             End If
-            If Me.IsColumnNull("CodCategFinanAjustes_adq") Then
-                Me.SetColumnNull("CodCategFinanAjustes_adq")
-            Else
+            If Not Me.IsColumnNull("CodCategFinanAjustes_adq") Then
                 MimEntity.CodCategFinanAjustes_adq = Me.CodCategFinanAjustes_adq
             End If
-            If Me.IsColumnNull("HistLancPadrao_adq") Then
-                Me.SetColumnNull("HistLancPadrao_adq")
-            Else
+            If Not Me.IsColumnNull("HistLancPadrao_adq") Then
                 MimEntity.HistLancPadrao_adq = Me.HistLancPadrao_adq
             End If
         End If

@@ -1758,14 +1758,10 @@ Public MustInherit Class _AjusteApuracaoICMS
 			ajusteapuracaoicmsInfo.DataCad_aai = Me.DataCad_aai
 			' A NULL CodigoTog_aai or NumTdpi_aai is not copied, so the info keeps its default for
 			' that field.
-			If Me.IsColumnNull("CodigoTog_aai") Then
-				MyBase.SetColumnNull("CodigoTog_aai")
-			Else
+			If Not Me.IsColumnNull("CodigoTog_aai") Then
 				ajusteapuracaoicmsInfo.CodigoTog_aai = Me.CodigoTog_aai
 			End If
-			If Me.IsColumnNull("NumTdpi_aai") Then
-				MyBase.SetColumnNull("NumTdpi_aai")
-			Else
+			If Not Me.IsColumnNull("NumTdpi_aai") Then
 				ajusteapuracaoicmsInfo.NumTdpi_aai = Me.NumTdpi_aai
 			End If
 

@@ -1372,29 +1372,19 @@ Public MustInherit Class _Alcada
 			objAlcadaInfo.Empresa_alc = Empresa_alc
 			objAlcadaInfo.Login_alc = Login_alc
 			objAlcadaInfo.Tipo_alc = Tipo_alc
-			If (IsColumnNull(ColumnNames.Valor_alc)) Then
-				SetColumnNull(ColumnNames.Valor_alc)
-			Else
+			If Not IsColumnNull(ColumnNames.Valor_alc) Then
         		objAlcadaInfo.Valor_alc = Valor_alc
 			End If
-			If (IsColumnNull(ColumnNames.UsrCad_alc)) Then
-				SetColumnNull(ColumnNames.UsrCad_alc)
-			Else
+			If Not IsColumnNull(ColumnNames.UsrCad_alc) Then
         		objAlcadaInfo.UsrCad_alc = UsrCad_alc
 			End If
-			If (IsColumnNull(ColumnNames.DtCad_alc)) Then
-				SetColumnNull(ColumnNames.DtCad_alc)
-			Else
+			If Not IsColumnNull(ColumnNames.DtCad_alc) Then
         		objAlcadaInfo.DtCad_alc = DtCad_alc
 			End If
-			If (IsColumnNull(ColumnNames.TipoValor_alc)) Then
-				SetColumnNull(ColumnNames.TipoValor_alc)
-			Else
+			If Not IsColumnNull(ColumnNames.TipoValor_alc) Then
         		objAlcadaInfo.TipoValor_alc = TipoValor_alc
 			End If
-			If (IsColumnNull(ColumnNames.Obra_alc)) Then
-				SetColumnNull(ColumnNames.Obra_alc)
-			Else
+			If Not IsColumnNull(ColumnNames.Obra_alc) Then
         		objAlcadaInfo.Obra_alc = Obra_alc
 			End If
 			objAlcadaInfo.Num_alc = Num_alc

@@ -1537,15 +1537,11 @@ End Sub
 			objAmbienteTrabFuncInfo.CodObr_AmbTrF = Me.CodObr_AmbTrF
 			' A null DescAtividade_AmbTrF is not copied, so the Info keeps its default for that
 			' field. Anexos_AmbTrF below works the same way.
-			If Me.IsColumnNull("DescAtividade_AmbTrF") Then
-				Me.SetColumnNull("DescAtividade_AmbTrF")
-			Else 			
+			If Not Me.IsColumnNull("DescAtividade_AmbTrF") Then
 			objAmbienteTrabFuncInfo.DescAtividade_AmbTrF = Me.DescAtividade_AmbTrF
 			End If
 			objAmbienteTrabFuncInfo.AtInat_AmbTrF = Me.AtInat_AmbTrF
-			If Me.IsColumnNull("Anexos_AmbTrF") Then
-				Me.SetColumnNull("Anexos_AmbTrF")
-			Else 			
+			If Not Me.IsColumnNull("Anexos_AmbTrF") Then
 			objAmbienteTrabFuncInfo.Anexos_AmbTrF = Me.Anexos_AmbTrF
 			End If
 			objAmbienteTrabFuncInfo.DataAlt_AmbTrF = Me.DataAlt_AmbTrF

@@ -1815,21 +1815,15 @@ Public MustInherit Class _AmbienteTrabalho
 
             ' A null optional column leaves the matching info field unset. Only non-null
             ' values are read through the typed getter, which has no null form.
-            If Me.IsColumnNull(ColumnNames.TerminoValidade_AmbTr) Then
-                Me.SetColumnNull(ColumnNames.TerminoValidade_AmbTr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TerminoValidade_AmbTr) Then
                 info.TerminoValidade_AmbTr = Me.TerminoValidade_AmbTr
             End If
 
-            If Me.IsColumnNull(ColumnNames.EmpresaTerc_AmbTr) Then
-                Me.SetColumnNull(ColumnNames.EmpresaTerc_AmbTr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaTerc_AmbTr) Then
                 info.EmpresaTerc_AmbTr = Me.EmpresaTerc_AmbTr
             End If
 
-            If Me.IsColumnNull(ColumnNames.ObraTerc_AmbTr) Then
-                Me.SetColumnNull(ColumnNames.ObraTerc_AmbTr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraTerc_AmbTr) Then
                 info.ObraTerc_AmbTr = Me.ObraTerc_AmbTr
             End If
 

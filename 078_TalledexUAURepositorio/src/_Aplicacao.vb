@@ -2244,9 +2244,7 @@ Public Overloads Function GetInfoData() as AplicacaoInfo
 		objAplicacaoInfo.NumAplic_apl = Me.NumAplic_apl
 		
 			' Trata campo nulo da tabela Obs_apl
-		If Me.IsColumnNull("Obs_apl") Then
-			Me.SetColumnNull("Obs_apl")
-		Else
+		If Not Me.IsColumnNull("Obs_apl") Then
 		' This is reached only for a non-null column. For a null one, the info field keeps its
 		' default.
 		objAplicacaoInfo.Obs_apl = Me.Obs_apl
@@ -2265,9 +2263,7 @@ Public Overloads Function GetInfoData() as AplicacaoInfo
 		objAplicacaoInfo.CodTipoApl_apl = Me.CodTipoApl_apl
 		
 			' Trata campo nulo da tabela Obra_apl
-		If Me.IsColumnNull("Obra_apl") Then
-			Me.SetColumnNull("Obra_apl")
-		Else
+		If Not Me.IsColumnNull("Obra_apl") Then
 		objAplicacaoInfo.Obra_apl = Me.Obra_apl
 		End If	
 		

@@ -587,15 +587,11 @@ Public MustInherit Class _AplicacaoInsumoPisCofins
 
             ' A null ST code is not copied, so the info object keeps its own unset value for that
             ' column.
-            If IsColumnNull("NumSTPis_aipc") Then
-                SetColumnNull("NumSTPis_aipc")
-            Else
+            If Not IsColumnNull("NumSTPis_aipc") Then
                 itemInfo.NumSTPis_aipc = NumSTPis_aipc
             End If
 
-            If IsColumnNull("NumSTCofins_aipc") Then
-                SetColumnNull("NumSTCofins_aipc")
-            Else
+            If Not IsColumnNull("NumSTCofins_aipc") Then
                 itemInfo.NumSTCofins_aipc = NumSTCofins_aipc
             End If
 

@@ -3765,91 +3765,61 @@ Public MustInherit Class _AplicacaoProdInsumo : Inherits SqlClientEntity
             ' For a nullable column that is null in the row, the info field is not assigned.
             ' It keeps the default of a new info, so the info cannot show the difference
             ' between null and that default unless the caller checks it another way.
-            If MyBase.IsColumnNull(ColumnNames.SufixoCFOP_api) Then
-                MyBase.SetColumnNull(ColumnNames.SufixoCFOP_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.SufixoCFOP_api) Then
                 ApisInfo.SufixoCFOP_api = Me.SufixoCFOP_api
             End If
             ApisInfo.IpiIncideICMS_api = Me.IpiIncideICMS_api
-            If MyBase.IsColumnNull(ColumnNames.NumSTIcms_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumSTIcms_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumSTIcms_api) Then
                 ApisInfo.NumSTIcms_api = Me.NumSTIcms_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumSTIpi_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumSTIpi_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumSTIpi_api) Then
                 ApisInfo.NumSTIpi_api = Me.NumSTIpi_api
             End If
             ApisInfo.CreditaIPI_api = Me.CreditaIPI_api
             ApisInfo.DebitaIPI_api = Me.DebitaIPI_api
-            If MyBase.IsColumnNull(ColumnNames.CodNatOper_api) Then
-                MyBase.SetColumnNull(ColumnNames.CodNatOper_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodNatOper_api) Then
                 ApisInfo.CodNatOper_api = Me.CodNatOper_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.NaturezaCredito_api) Then
-                MyBase.SetColumnNull(ColumnNames.NaturezaCredito_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NaturezaCredito_api) Then
                 ApisInfo.NaturezaCredito_api = Me.NaturezaCredito_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.TipoCredito_api) Then
-                MyBase.SetColumnNull(ColumnNames.TipoCredito_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.TipoCredito_api) Then
                 ApisInfo.TipoCredito_api = Me.TipoCredito_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.ModalidadeBaseICMS_api) Then
-                MyBase.SetColumnNull(ColumnNames.ModalidadeBaseICMS_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ModalidadeBaseICMS_api) Then
                 ApisInfo.ModalidadeBaseICMS_api = Me.ModalidadeBaseICMS_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.ModalidadeBaseICMSST_api) Then
-                MyBase.SetColumnNull(ColumnNames.ModalidadeBaseICMSST_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ModalidadeBaseICMSST_api) Then
                 ApisInfo.ModalidadeBaseICMSST_api = Me.ModalidadeBaseICMSST_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.MotivoDesoneracaoICMS_api) Then
-                MyBase.SetColumnNull(ColumnNames.MotivoDesoneracaoICMS_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.MotivoDesoneracaoICMS_api) Then
                 ApisInfo.MotivoDesoneracaoICMS_api = Me.MotivoDesoneracaoICMS_api
             End If
             ApisInfo.AtInat_api = Me.AtInat_api
             ApisInfo.UsrCad_api = Me.UsrCad_api
             ApisInfo.DataCad_api = Me.DataCad_api
             ApisInfo.UsoPara_api = Me.UsoPara_api
-            If MyBase.IsColumnNull(ColumnNames.OrigemProduto_api) Then
-                MyBase.SetColumnNull(ColumnNames.OrigemProduto_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.OrigemProduto_api) Then
                 ApisInfo.OrigemProduto_api = Me.OrigemProduto_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumCSOSN_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumCSOSN_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumCSOSN_api) Then
                 ApisInfo.NumCSOSN_api = Me.NumCSOSN_api
             End If
             ApisInfo.CreditaICMS_api = Me.CreditaICMS_api
-            If MyBase.IsColumnNull(ColumnNames.NumSTCBSIBS_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumSTCBSIBS_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumSTCBSIBS_api) Then
                 ApisInfo.NumSTCBSIBS_api = Me.NumSTCBSIBS_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumClassTrib_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumClassTrib_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumClassTrib_api) Then
                 ApisInfo.NumClassTrib_api = Me.NumClassTrib_api
             End If
             ' The reduction percentages are read with no null test, unlike the nullable
             ' integer and text columns above.
             ApisInfo.PorcentReducaoCBS_api = Me.PorcentReducaoCBS_api
             ApisInfo.PorcentReducaoIBS_api = Me.PorcentReducaoIBS_api
-            If MyBase.IsColumnNull(ColumnNames.NumSTCBSIBSReg_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumSTCBSIBSReg_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumSTCBSIBSReg_api) Then
                 ApisInfo.NumSTCBSIBSReg_api = Me.NumSTCBSIBSReg_api
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumClassTribReg_api) Then
-                MyBase.SetColumnNull(ColumnNames.NumClassTribReg_api)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumClassTribReg_api) Then
                 ApisInfo.NumClassTribReg_api = Me.NumClassTribReg_api
             End If
         End If

@@ -1200,24 +1200,16 @@ Public MustInherit Class _AplicacaoProdutoPisCofins
             objInfo.PorcCofins_appc = Me.PorcCofins_appc
             ' When one of the four situation-code columns is null, the matching field of
             ' objInfo is not assigned.
-            If MyBase.IsColumnNull("NumSTPisOper_appc") Then
-                MyBase.SetColumnNull("NumSTPisOper_appc")
-            Else
+            If Not MyBase.IsColumnNull("NumSTPisOper_appc") Then
                 objInfo.NumSTPisOper_appc = Me.NumSTPisOper_appc
             End If
-            If MyBase.IsColumnNull("NumSTCofinsOper_appc") Then
-                MyBase.SetColumnNull("NumSTCofinsOper_appc")
-            Else
+            If Not MyBase.IsColumnNull("NumSTCofinsOper_appc") Then
                 objInfo.NumSTCofinsOper_appc = Me.NumSTCofinsOper_appc
             End If
-            If MyBase.IsColumnNull("NumSTPisFin_appc") Then
-                MyBase.SetColumnNull("NumSTPisFin_appc")
-            Else
+            If Not MyBase.IsColumnNull("NumSTPisFin_appc") Then
                 objInfo.NumSTPisFin_appc = Me.NumSTPisFin_appc
             End If
-            If MyBase.IsColumnNull("NumSTCofinsFin_appc") Then
-                MyBase.SetColumnNull("NumSTCofinsFin_appc")
-            Else
+            If Not MyBase.IsColumnNull("NumSTCofinsFin_appc") Then
                 objInfo.NumSTCofinsFin_appc = Me.NumSTCofinsFin_appc
             End If
             objInfo.IncidenciaTributaria_appc = Me.IncidenciaTributaria_appc

@@ -199,24 +199,16 @@ Partial Public MustInherit Class _AprovEmissao
             objAprovEmissaoInfo.Obra_apv = Obra_apv
             objAprovEmissaoInfo.Quem_apv = Quem_apv
             ' For a null column, the matching field of the returned info object is not set.
-            If IsColumnNull("DataAprov_apv") Then
-                SetColumnNull("DataAprov_apv")
-            Else
+            If Not IsColumnNull("DataAprov_apv") Then
                 objAprovEmissaoInfo.DataAprov_apv = DataAprov_apv
             End If
-            If IsColumnNull("CodCargo_apv") Then
-                SetColumnNull("CodCargo_apv")
-            Else
+            If Not IsColumnNull("CodCargo_apv") Then
                 objAprovEmissaoInfo.CodCargo_apv = CodCargo_apv
             End If
-            If IsColumnNull("CodDep_apv") Then
-                SetColumnNull("CodDep_apv")
-            Else
+            If Not IsColumnNull("CodDep_apv") Then
                 objAprovEmissaoInfo.CodDep_apv = CodDep_apv
             End If
-            If IsColumnNull("NumJusAprov_apv") Then
-                SetColumnNull("NumJusAprov_apv")
-            Else
+            If Not IsColumnNull("NumJusAprov_apv") Then
                 objAprovEmissaoInfo.NumJusAprov_apv = NumJusAprov_apv
             End If
             objAprovEmissaoInfo.Num_apv = Num_apv

@@ -165,19 +165,13 @@ Partial Public Class _AprovacaoAcordoCorporativo
             objInfo.DataAprov_aac = DataAprov_aac
             ' For NULL optional columns nothing is copied, so the info keeps its own default for
             ' them.
-            If IsColumnNull(ColumnNames.CodCargo_aac) Then
-                SetColumnNull(ColumnNames.CodCargo_aac)
-            Else
+            If Not IsColumnNull(ColumnNames.CodCargo_aac) Then
                 objInfo.CodCargo_aac = CodCargo_aac
             End If
-            If IsColumnNull(ColumnNames.NumJusAprov_aac) Then
-                SetColumnNull(ColumnNames.NumJusAprov_aac)
-            Else
+            If Not IsColumnNull(ColumnNames.NumJusAprov_aac) Then
                 objInfo.NumJusAprov_aac = NumJusAprov_aac
             End If
-            If IsColumnNull(ColumnNames.CodDep_aac) Then
-                SetColumnNull(ColumnNames.CodDep_aac)
-            Else
+            If Not IsColumnNull(ColumnNames.CodDep_aac) Then
                 objInfo.CodDep_aac = CodDep_aac
             End If
 

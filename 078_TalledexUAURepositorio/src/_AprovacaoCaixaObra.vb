@@ -607,21 +607,15 @@ Public MustInherit Class _AprovacaoCaixaObra
             
                 ' Null optional columns are not copied, so the info keeps the value it had when
                 ' created for those fields.
-                If Me.IsColumnNull("NumProc_ApCx") Then
-                    SetColumnNull("NumProc_ApCx")
-                Else
+                If Not Me.IsColumnNull("NumProc_ApCx") Then
                     objAprovacaoCaixaObraInfo.NumProc_ApCx = Me.NumProc_ApCx
                 End If
             
-                If Me.IsColumnNull("EmpresaProc_ApCx") Then
-                    SetColumnNull("EmpresaProc_ApCx")
-                Else
+                If Not Me.IsColumnNull("EmpresaProc_ApCx") Then
                     objAprovacaoCaixaObraInfo.EmpresaProc_ApCx = Me.EmpresaProc_ApCx
                 End If
             
-                If Me.IsColumnNull("ObraProc_ApCx") Then
-                    SetColumnNull("ObraProc_ApCx")
-                Else
+                If Not Me.IsColumnNull("ObraProc_ApCx") Then
                     objAprovacaoCaixaObraInfo.ObraProc_ApCx = Me.ObraProc_ApCx
                 End If
             

@@ -1543,21 +1543,15 @@ Public MustInherit Class _AprovacaoContrato
 			_info.CodCont_ApCont = CodCont_ApCont
 			_info.UsrAprov_ApCont = UsrAprov_ApCont
 			_info.DataAprov_ApCont = DataAprov_ApCont
-			If MyBase.IsColumnNull(ColumnNames.CodCargo_ApCont) Then
-				MyBase.SetColumnNull(ColumnNames.CodCargo_ApCont)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodCargo_ApCont) Then
 				_info.CodCargo_ApCont = CodCargo_ApCont
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.CodDep_ApCont) Then
-				MyBase.SetColumnNull(ColumnNames.CodDep_ApCont)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodDep_ApCont) Then
 				_info.CodDep_ApCont = CodDep_ApCont
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.NumJusAprov_ApCont) Then
-				MyBase.SetColumnNull(ColumnNames.NumJusAprov_ApCont)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumJusAprov_ApCont) Then
 				_info.NumJusAprov_ApCont = NumJusAprov_ApCont
 			End If
 

@@ -1648,19 +1648,13 @@ cmd.Parameters.Append(_AprovacaoContratoHist.Parameters.NumAp_ApContHist)
     objAprovacaoContratoHistInfo.UsrAprov_ApContHist = Me.UsrAprov_ApContHist
     objAprovacaoContratoHistInfo.DataAprov_ApContHist = Me.DataAprov_ApContHist
     ' Null columns are not copied, so the info object keeps its own default for them.
-    If (Me.IsColumnNull("CodCargo_ApContHist")) Then
-      Me.SetColumnNull("CodCargo_ApContHist")
-     Else 
+    If Not Me.IsColumnNull("CodCargo_ApContHist") Then
       objAprovacaoContratoHistInfo.CodCargo_ApContHist = Me.CodCargo_ApContHist
     End If
-    If (Me.IsColumnNull("CodDep_ApContHist")) Then
-      Me.SetColumnNull("CodDep_ApContHist")
-     Else 
+    If Not Me.IsColumnNull("CodDep_ApContHist") Then
       objAprovacaoContratoHistInfo.CodDep_ApContHist = Me.CodDep_ApContHist
     End If
-    If (Me.IsColumnNull("NumJusAprov_ApContHist")) Then
-      Me.SetColumnNull("NumJusAprov_ApContHist")
-     Else 
+    If Not Me.IsColumnNull("NumJusAprov_ApContHist") Then
       objAprovacaoContratoHistInfo.NumJusAprov_ApContHist = Me.NumJusAprov_ApContHist
     End If
     ' The key is copied last, after all the other columns.

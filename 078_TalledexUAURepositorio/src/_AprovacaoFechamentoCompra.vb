@@ -1909,19 +1909,13 @@ End Sub
 		objInfo.DataAprov_apFC = Me.DataAprov_apFC
 		' Null nullable columns are left unset on the returned info object, so callers must check
 		' for null themselves instead of reading a default value.
-		If IsColumnNull("CodCargo_apFC") Then
-			SetColumnNull("CodCargo_apFC")
-		Else
+		If Not IsColumnNull("CodCargo_apFC") Then
 			objInfo.CodCargo_apFC = Me.CodCargo_apFC
 		End If
-		If IsColumnNull("CodDep_apFC") Then
-			SetColumnNull("CodDep_apFC")
-		Else
+		If Not IsColumnNull("CodDep_apFC") Then
 			objInfo.CodDep_apFC = Me.CodDep_apFC
 		End If
-		If IsColumnNull("NumJusAprov_apFC") Then
-			SetColumnNull("NumJusAprov_apFC")
-		Else
+		If Not IsColumnNull("NumJusAprov_apFC") Then
 			objInfo.NumJusAprov_apFC = Me.NumJusAprov_apFC
 		End If
 		' The key is copied last. Every field of the current row is already present on the

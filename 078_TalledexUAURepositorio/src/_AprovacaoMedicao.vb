@@ -1585,19 +1585,13 @@ Public MustInherit Class _AprovacaoMedicao
         objAprovacaoMedicaoInfo.CodMed_apmed = Me.CodMed_apmed 
         objAprovacaoMedicaoInfo.UsrAprov_apmed = Me.UsrAprov_apmed 
         objAprovacaoMedicaoInfo.DataAprov_apmed = Me.DataAprov_apmed 
-        If Me.IsColumnNull("CodCargo_apmed") Then
-          MyBase.SetColumnNull("CodCargo_apmed")
-        Else
+        If Not Me.IsColumnNull("CodCargo_apmed") Then
           objAprovacaoMedicaoInfo.CodCargo_apmed = Me.CodCargo_apmed
         End If
-        If Me.IsColumnNull("CodDep_apmed") Then
-          MyBase.SetColumnNull("CodDep_apmed")
-        Else
+        If Not Me.IsColumnNull("CodDep_apmed") Then
           objAprovacaoMedicaoInfo.CodDep_apmed = Me.CodDep_apmed
         End If
-        If Me.IsColumnNull("NumJusAprov_apmed") Then
-          MyBase.SetColumnNull("NumJusAprov_apmed")
-        Else
+        If Not Me.IsColumnNull("NumJusAprov_apmed") Then
           objAprovacaoMedicaoInfo.NumJusAprov_apmed = Me.NumJusAprov_apmed
         End If
 				' The key is copied last, after the nullable columns have been handled.

@@ -965,19 +965,13 @@ Public MustInherit Class _AprovacaoPedMat
 			objAprovacaoPedMatInfo.DataAprov_ApPedM = Me.DataAprov_ApPedM
 			' A null optional column is not copied to the returned object, which keeps that
 			' property at its default.
-			If MyBase.IsColumnNull("CodCargo_ApPedM") Then
-				MyBase.SetColumnNull("CodCargo_ApPedM")
-			Else
+			If Not MyBase.IsColumnNull("CodCargo_ApPedM") Then
 				objAprovacaoPedMatInfo.CodCargo_ApPedM = Me.CodCargo_ApPedM
 			End If
-			If MyBase.IsColumnNull("CodDep_ApPedM") Then
-				MyBase.SetColumnNull("CodDep_ApPedM")
-			Else
+			If Not MyBase.IsColumnNull("CodDep_ApPedM") Then
 				objAprovacaoPedMatInfo.CodDep_ApPedM = Me.CodDep_ApPedM
 			End If
-			If MyBase.IsColumnNull("NumJusAprov_ApPedM") Then
-				MyBase.SetColumnNull("NumJusAprov_ApPedM")
-			Else
+			If Not MyBase.IsColumnNull("NumJusAprov_ApPedM") Then
 				objAprovacaoPedMatInfo.NumJusAprov_ApPedM = Me.NumJusAprov_ApPedM
 			End If
 			objAprovacaoPedMatInfo.Num_ApPedM = Me.Num_ApPedM

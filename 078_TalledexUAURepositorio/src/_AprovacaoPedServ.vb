@@ -1709,19 +1709,13 @@ Public MustInherit Class _AprovacaoPedServ
                 objInfo.DataAprov_ApPedS = Me.DataAprov_ApPedS
                 ' A null optional column leaves the matching field of the returned object at its
                 ' default value.
-                If MyBase.IsColumnNull("CodCargo_ApPedS") Then
-                    MyBase.SetColumnNull("CodCargo_ApPedS")
-                Else
+                If Not MyBase.IsColumnNull("CodCargo_ApPedS") Then
                     objInfo.CodCargo_ApPedS = Me.CodCargo_ApPedS
                 End If
-                If MyBase.IsColumnNull("CodDep_ApPedS") Then
-                    MyBase.SetColumnNull("CodDep_ApPedS")
-                Else
+                If Not MyBase.IsColumnNull("CodDep_ApPedS") Then
                     objInfo.CodDep_ApPedS = Me.CodDep_ApPedS
                 End If
-                If MyBase.IsColumnNull("NumJusAprov_ApPedS") Then
-                    MyBase.SetColumnNull("NumJusAprov_ApPedS")
-                Else
+                If Not MyBase.IsColumnNull("NumJusAprov_ApPedS") Then
                     objInfo.NumJusAprov_ApPedS = Me.NumJusAprov_ApPedS
                 End If
                 objInfo.Num_ApPedS = Me.Num_ApPedS

@@ -321,19 +321,13 @@ Partial Public Class _AprovacaoPlanejamento
         objAprovacaoPlanejamentoInfo.NumSap_ApPlan = Me.NumSap_ApPlan
         objAprovacaoPlanejamentoInfo.UsrAprov_ApPlan = Me.UsrAprov_ApPlan
         objAprovacaoPlanejamentoInfo.DataAprov_ApPlan = Me.DataAprov_ApPlan
-        If Me.IsColumnNull("CodCargo_ApPlan") Then
-            MyBase.SetColumnNull("CodCargo_ApPlan")
-        Else
+        If Not Me.IsColumnNull("CodCargo_ApPlan") Then
             objAprovacaoPlanejamentoInfo.CodCargo_ApPlan = Me.CodCargo_ApPlan
         End If
-        If Me.IsColumnNull("CodDep_ApPlan") Then
-            MyBase.SetColumnNull("CodDep_ApPlan")
-        Else
+        If Not Me.IsColumnNull("CodDep_ApPlan") Then
             objAprovacaoPlanejamentoInfo.CodDep_ApPlan = Me.CodDep_ApPlan
         End If
-        If Me.IsColumnNull("NumJusAprov_ApPlan") Then
-            MyBase.SetColumnNull("NumJusAprov_ApPlan")
-        Else
+        If Not Me.IsColumnNull("NumJusAprov_ApPlan") Then
             objAprovacaoPlanejamentoInfo.NumJusAprov_ApPlan = Me.NumJusAprov_ApPlan
         End If
         objAprovacaoPlanejamentoInfo.Num_ApPlan = Me.Num_ApPlan

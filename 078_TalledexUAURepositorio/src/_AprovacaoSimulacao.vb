@@ -1716,19 +1716,13 @@ End Class
 			objAprovacaoSimulacaoInfo.NumCot_apsim = Me.NumCot_apsim
 			objAprovacaoSimulacaoInfo.UsrAprov_apsim = Me.UsrAprov_apsim
 			objAprovacaoSimulacaoInfo.DataAprov_apsim = Me.DataAprov_apsim
-			If Me.IsColumnNull("CodCargo_apsim") Then
-				Me.SetColumnNull("CodCargo_apsim")
-			Else
+			If Not Me.IsColumnNull("CodCargo_apsim") Then
 				objAprovacaoSimulacaoInfo.CodCargo_apsim = Me.CodCargo_apsim
 			End If
-			If Me.IsColumnNull("CodDep_apsim") Then
-				Me.SetColumnNull("CodDep_apsim")
-			Else
+			If Not Me.IsColumnNull("CodDep_apsim") Then
 				objAprovacaoSimulacaoInfo.CodDep_apsim = Me.CodDep_apsim
 			End If
-			If Me.IsColumnNull("NumJusAprov_apsim") Then
-				Me.SetColumnNull("NumJusAprov_apsim")
-			Else
+			If Not Me.IsColumnNull("NumJusAprov_apsim") Then
 				objAprovacaoSimulacaoInfo.NumJusAprov_apsim = Me.NumJusAprov_apsim
 			End If
 			' The key is copied last, along with the other columns, so the returned info can

@@ -1761,21 +1761,15 @@ End Function
             entityInfo.NumCot_apSC = Me.NumCot_apSC
             entityInfo.UsrAprov_apSC = Me.UsrAprov_apSC
             entityInfo.DataAprov_apSC = Me.DataAprov_apSC
-        If MyBase.IsColumnNull(ColumnNames.CodCargo_ApSC) THen
-        MyBase.SetColumnNull(ColumnNames.CodCargo_ApSC)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.CodCargo_ApSC) Then
             entityInfo.CodCargo_ApSC = Me.CodCargo_ApSC
         End If
 
-        If MyBase.IsColumnNull(ColumnNames.CodDep_ApSC) THen
-        MyBase.SetColumnNull(ColumnNames.CodDep_ApSC)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.CodDep_ApSC) Then
             entityInfo.CodDep_ApSC = Me.CodDep_ApSC
         End If
 
-        If MyBase.IsColumnNull(ColumnNames.NumJusAprov_apSC) THen
-        MyBase.SetColumnNull(ColumnNames.NumJusAprov_apSC)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.NumJusAprov_apSC) Then
             entityInfo.NumJusAprov_apSC = Me.NumJusAprov_apSC
         End If
 

@@ -1863,16 +1863,12 @@ Private _aggregateClause As AggregateClause = Nothing
                objAprovacaoValorLimitePlanejadoInfo.ValorPlanejado_avlp = Me.ValorPlanejado_avlp
                ' When the column is null, the info's ValorLimite_avlp is left at its default and
                ' no value is read from the row.
-               If Me.IsColumnNull("ValorLimite_avlp") Then
-                   Me.SetColumnNull("ValorLimite_avlp")
-               Else
+               If Not Me.IsColumnNull("ValorLimite_avlp") Then
                    objAprovacaoValorLimitePlanejadoInfo.ValorLimite_avlp = Me.ValorLimite_avlp
                End If
                ' When the column is null, the info's ValorRealizado_avlp is left at its default
                ' and no value is read from the row.
-               If Me.IsColumnNull("ValorRealizado_avlp") Then
-                   Me.SetColumnNull("ValorRealizado_avlp")
-               Else
+               If Not Me.IsColumnNull("ValorRealizado_avlp") Then
                    objAprovacaoValorLimitePlanejadoInfo.ValorRealizado_avlp = Me.ValorRealizado_avlp
                End If
                objAprovacaoValorLimitePlanejadoInfo.TipoControle_avlp = Me.TipoControle_avlp

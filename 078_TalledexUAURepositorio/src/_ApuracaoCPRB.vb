@@ -1029,42 +1029,30 @@ Public MustInherit Class _ApuracaoCPRB
             objApuracaoCPRBInfo.ValorCPRB_ApCprb = Me.ValorCPRB_ApCprb
             ' A null column leaves the matching info field at the value a new info starts with.
             ' Non-nullable columns are copied without a null test.
-            If Me.IsColumnNull("IndSubstPatr_ApCprb") Then
-                Me.SetColumnNull("IndSubstPatr_ApCprb")
-            Else
+            If Not Me.IsColumnNull("IndSubstPatr_ApCprb") Then
                 objApuracaoCPRBInfo.IndSubstPatr_ApCprb = Me.IndSubstPatr_ApCprb
             End If
 
-            If Me.IsColumnNull("PerRedContrib_ApCprb") Then
-                Me.SetColumnNull("PerRedContrib_ApCprb")
-            Else
+            If Not Me.IsColumnNull("PerRedContrib_ApCprb") Then
                 objApuracaoCPRBInfo.PerRedContrib_ApCprb = Me.PerRedContrib_ApCprb
             End If
 
-            If Me.IsColumnNull("FatorPeriodo_ApCprb") Then
-                Me.SetColumnNull("FatorPeriodo_ApCprb")
-            Else
+            If Not Me.IsColumnNull("FatorPeriodo_ApCprb") Then
                 objApuracaoCPRBInfo.FatorPeriodo_ApCprb = Me.FatorPeriodo_ApCprb
             End If
 
             objApuracaoCPRBInfo.DtCadastro_ApCprb = Me.DtCadastro_ApCprb
             objApuracaoCPRBInfo.UsrCad_ApCprb = Me.UsrCad_ApCprb
-            If Me.IsColumnNull("DtAlteracao_ApCprb") Then
-                Me.SetColumnNull("DtAlteracao_ApCprb")
-            Else
+            If Not Me.IsColumnNull("DtAlteracao_ApCprb") Then
                 objApuracaoCPRBInfo.DtAlteracao_ApCprb = Me.DtAlteracao_ApCprb
             End If
 
-            If Me.IsColumnNull("UsrAlt_ApCprb") Then
-                Me.SetColumnNull("UsrAlt_ApCprb")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_ApCprb") Then
                 objApuracaoCPRBInfo.UsrAlt_ApCprb = Me.UsrAlt_ApCprb
             End If
 
             objApuracaoCPRBInfo.Adicao_ApCprb = Me.Adicao_ApCprb
-            If Me.IsColumnNull("PerRedContribAutomatico_ApCprb") Then
-                Me.SetColumnNull("PerRedContribAutomatico_ApCprb")
-            Else
+            If Not Me.IsColumnNull("PerRedContribAutomatico_ApCprb") Then
                 objApuracaoCPRBInfo.PerRedContribAutomatico_ApCprb = Me.PerRedContribAutomatico_ApCprb
             End If
 

@@ -2480,9 +2480,7 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
             objApuracaoCPRBDetalheInfo.Aliquota_ApCprbD = Me.Aliquota_ApCprbD
             objApuracaoCPRBDetalheInfo.ValorCPRB_ApCprbD = Me.ValorCPRB_ApCprbD
             ' When CodAtividade is null, the info object's CodAtividade is never assigned.
-            If Me.IsColumnNull(ColumnNames.CodAtividade_ApCprbD) Then
-                Me.SetColumnNull(ColumnNames.CodAtividade_ApCprbD)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodAtividade_ApCprbD) Then
                 objApuracaoCPRBDetalheInfo.CodAtividade_ApCprbD = Me.CodAtividade_ApCprbD
             End If
             objApuracaoCPRBDetalheInfo.Desonerada_ApCprbD = Me.Desonerada_ApCprbD

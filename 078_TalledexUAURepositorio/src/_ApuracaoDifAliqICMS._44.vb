@@ -196,24 +196,16 @@ Partial Public MustInherit Class _ApuracaoDifAliqICMS
             objApuracaoDifAliqICMSInfo.ValDiferenca_apd = Me.ValDiferenca_apd
             objApuracaoDifAliqICMSInfo.UsrCad_apd = Me.UsrCad_apd
             objApuracaoDifAliqICMSInfo.DataCad_apd = Me.DataCad_apd
-            If (MyBase.IsColumnNull(ColumnNames.NumCimp_apd)) Then
-                MyBase.SetColumnNull(ColumnNames.NumCimp_apd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumCimp_apd) Then
                 objApuracaoDifAliqICMSInfo.NumCimp_apd = Me.NumCimp_apd
             End If
-            If (MyBase.IsColumnNull(ColumnNames.EmpresaProc_apd)) Then
-                MyBase.SetColumnNull(ColumnNames.EmpresaProc_apd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.EmpresaProc_apd) Then
                 objApuracaoDifAliqICMSInfo.EmpresaProc_apd = Me.EmpresaProc_apd
             End If
-            If (MyBase.IsColumnNull(ColumnNames.ObraProc_apd)) Then
-                MyBase.SetColumnNull(ColumnNames.ObraProc_apd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ObraProc_apd) Then
                 objApuracaoDifAliqICMSInfo.ObraProc_apd = Me.ObraProc_apd
             End If
-            If (MyBase.IsColumnNull(ColumnNames.NumProc_apd)) Then
-                MyBase.SetColumnNull(ColumnNames.NumProc_apd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumProc_apd) Then
                 objApuracaoDifAliqICMSInfo.NumProc_apd = Me.NumProc_apd
             End If
 

@@ -668,16 +668,12 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
             objApuracaoIRPJCSLLInfo.DataCad_aic = Me.DataCad_aic
 
             'trecho de dados não gerado, pois, coluna NumCimpIRPJ_aic é associada a uma tabela 
-            If Me.IsColumnNull("NumCimpIRPJ_aic") Then
-                Me.SetColumnNull("NumCimpIRPJ_aic")
-            Else
+            If Not Me.IsColumnNull("NumCimpIRPJ_aic") Then
                 objApuracaoIRPJCSLLInfo.NumCimpIRPJ_aic = Me.NumCimpIRPJ_aic
             End If
 
             'trecho de dados não gerado, pois, coluna NumCimpCSLL_aic é associada a uma tabela 
-            If Me.IsColumnNull("NumCimpCSLL_aic") Then
-                Me.SetColumnNull("NumCimpCSLL_aic")
-            Else
+            If Not Me.IsColumnNull("NumCimpCSLL_aic") Then
                 objApuracaoIRPJCSLLInfo.NumCimpCSLL_aic = Me.NumCimpCSLL_aic
             End If
 
@@ -688,16 +684,12 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
             objApuracaoIRPJCSLLInfo.ValTotCreditoCSLL_aic = Me.ValTotCreditoCSLL_aic
 
             ' trecho de dados não gerado , pois, a coluna ValAcumuladoCreditoIRPJ_aic é Null 
-            If Me.IsColumnNull("ValAcumuladoCreditoIRPJ_aic") Then
-                Me.SetColumnNull("ValAcumuladoCreditoIRPJ_aic")
-            Else
+            If Not Me.IsColumnNull("ValAcumuladoCreditoIRPJ_aic") Then
                 objApuracaoIRPJCSLLInfo.ValAcumuladoCreditoIRPJ_aic = Me.ValAcumuladoCreditoIRPJ_aic
             End If
 
             ' trecho de dados não gerado , pois, a coluna ValAcumuladoCreditoCSLL_aic é Null 
-            If Me.IsColumnNull("ValAcumuladoCreditoCSLL_aic") Then
-                Me.SetColumnNull("ValAcumuladoCreditoCSLL_aic")
-            Else
+            If Not Me.IsColumnNull("ValAcumuladoCreditoCSLL_aic") Then
                 objApuracaoIRPJCSLLInfo.ValAcumuladoCreditoCSLL_aic = Me.ValAcumuladoCreditoCSLL_aic
             End If
 
@@ -706,44 +698,32 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
             objApuracaoIRPJCSLLInfo.ValCreditoPeriodoCSLL_aic = Me.ValCreditoPeriodoCSLL_aic
 
             'trecho de dados não gerado, pois, coluna CapIRRFRetido_aic é associada a uma tabela 
-            If Me.IsColumnNull("CapIRRFRetido_aic") Then
-                Me.SetColumnNull("CapIRRFRetido_aic")
-            Else
+            If Not Me.IsColumnNull("CapIRRFRetido_aic") Then
                 objApuracaoIRPJCSLLInfo.CapIRRFRetido_aic = Me.CapIRRFRetido_aic
             End If
 
             'trecho de dados não gerado, pois, coluna CapIRPJTotal_aic é associada a uma tabela 
-            If Me.IsColumnNull("CapIRPJTotal_aic") Then
-                Me.SetColumnNull("CapIRPJTotal_aic")
-            Else
+            If Not Me.IsColumnNull("CapIRPJTotal_aic") Then
                 objApuracaoIRPJCSLLInfo.CapIRPJTotal_aic = Me.CapIRPJTotal_aic
             End If
 
             'trecho de dados não gerado, pois, coluna CapIRPJCredito_aic é associada a uma tabela 
-            If Me.IsColumnNull("CapIRPJCredito_aic") Then
-                Me.SetColumnNull("CapIRPJCredito_aic")
-            Else
+            If Not Me.IsColumnNull("CapIRPJCredito_aic") Then
                 objApuracaoIRPJCSLLInfo.CapIRPJCredito_aic = Me.CapIRPJCredito_aic
             End If
 
             'trecho de dados não gerado, pois, coluna CapCSLLRetida_aic é associada a uma tabela 
-            If Me.IsColumnNull("CapCSLLRetida_aic") Then
-                Me.SetColumnNull("CapCSLLRetida_aic")
-            Else
+            If Not Me.IsColumnNull("CapCSLLRetida_aic") Then
                 objApuracaoIRPJCSLLInfo.CapCSLLRetida_aic = Me.CapCSLLRetida_aic
             End If
 
             'trecho de dados não gerado, pois, coluna CapCSLLTotal_aic é associada a uma tabela 
-            If Me.IsColumnNull("CapCSLLTotal_aic") Then
-                Me.SetColumnNull("CapCSLLTotal_aic")
-            Else
+            If Not Me.IsColumnNull("CapCSLLTotal_aic") Then
                 objApuracaoIRPJCSLLInfo.CapCSLLTotal_aic = Me.CapCSLLTotal_aic
             End If
 
             'trecho de dados não gerado, pois, coluna CapCSLLCredito_aic é associada a uma tabela 
-            If Me.IsColumnNull("CapCSLLCredito_aic") Then
-                Me.SetColumnNull("CapCSLLCredito_aic")
-            Else
+            If Not Me.IsColumnNull("CapCSLLCredito_aic") Then
                 objApuracaoIRPJCSLLInfo.CapCSLLCredito_aic = Me.CapCSLLCredito_aic
             End If
 

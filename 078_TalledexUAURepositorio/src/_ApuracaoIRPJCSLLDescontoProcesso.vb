@@ -515,19 +515,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLDescontoProcesso
         If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Num_aicdp = Num_aicdp
             ' A null column leaves the matching info field unset instead of copying a value.
-            If MyBase.IsColumnNull("NumAicv_aicdp") Then
-                MyBase.SetColumnNull("NumAicv_aicdp")
-            Else
+            If Not MyBase.IsColumnNull("NumAicv_aicdp") Then
                 objInfo.NumAicv_aicdp = NumAicv_aicdp
             End If
-            If MyBase.IsColumnNull("EmpresaProc_aicdp") Then
-                MyBase.SetColumnNull("EmpresaProc_aicdp")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaProc_aicdp") Then
                 objInfo.EmpresaProc_aicdp = EmpresaProc_aicdp
             End If
-            If MyBase.IsColumnNull("ObraProc_aicdp") Then
-                MyBase.SetColumnNull("ObraProc_aicdp")
-            Else
+            If Not MyBase.IsColumnNull("ObraProc_aicdp") Then
                 objInfo.ObraProc_aicdp = ObraProc_aicdp
             End If
             objInfo.NumProc_aicdp = NumProc_aicdp

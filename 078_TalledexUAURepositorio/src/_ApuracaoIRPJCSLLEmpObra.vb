@@ -1562,19 +1562,13 @@ Public MustInherit Class _ApuracaoIRPJCSLLEmpObra
         ' case an Info with no values assigned is returned.
         If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
             objInfo.Num_aiceo = Me.Num_aiceo
-            If MyBase.IsColumnNull(ColumnNames.NumAic_aiceo) Then
-                MyBase.SetColumnNull(ColumnNames.NumAic_aiceo)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumAic_aiceo) Then
                 objInfo.NumAic_aiceo = Me.NumAic_aiceo
             End If
-            If MyBase.IsColumnNull(ColumnNames.Empresa_aiceo) Then
-                MyBase.SetColumnNull(ColumnNames.Empresa_aiceo)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Empresa_aiceo) Then
                 objInfo.Empresa_aiceo = Me.Empresa_aiceo
             End If
-            If MyBase.IsColumnNull(ColumnNames.Obra_aiceo) Then
-                MyBase.SetColumnNull(ColumnNames.Obra_aiceo)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Obra_aiceo) Then
                 objInfo.Obra_aiceo = Me.Obra_aiceo
             End If
             objInfo.PorcReceita_aiceo = Me.PorcReceita_aiceo

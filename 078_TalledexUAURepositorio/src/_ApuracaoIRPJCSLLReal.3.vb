@@ -421,9 +421,7 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
 			
 					' When the column is null, the info object's Trimestre_aicr is left as it
 					' was created.
-					If Me.IsColumnNull("Trimestre_aicr") Then
-						SetColumnNull("Trimestre_aicr")
-					Else
+					If Not Me.IsColumnNull("Trimestre_aicr") Then
 						objApuracaoIRPJCSLLRealInfo.Trimestre_aicr = Trimestre_aicr
 					End If
 				
@@ -469,15 +467,11 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
 			
 				objApuracaoIRPJCSLLRealInfo.ValCSLLliquido_aicr = ValCSLLliquido_aicr
 			
-					If Me.IsColumnNull("NumCimpIRPJ_aicr") Then
-						SetColumnNull("NumCimpIRPJ_aicr")
-					Else
+					If Not Me.IsColumnNull("NumCimpIRPJ_aicr") Then
 						objApuracaoIRPJCSLLRealInfo.NumCimpIRPJ_aicr = NumCimpIRPJ_aicr
 					End If
 				
-					If Me.IsColumnNull("NumCimpCSLL_aicr") Then
-						SetColumnNull("NumCimpCSLL_aicr")
-					Else
+					If Not Me.IsColumnNull("NumCimpCSLL_aicr") Then
 						objApuracaoIRPJCSLLRealInfo.NumCimpCSLL_aicr = NumCimpCSLL_aicr
 					End If
 				

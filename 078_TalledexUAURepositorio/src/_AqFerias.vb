@@ -2253,38 +2253,26 @@ End Class
 			objAqFeriasInfo.DataIni_AqF = Me.DataIni_AqF
 			objAqFeriasInfo.DataFim_AqF = Me.DataFim_AqF
 			objAqFeriasInfo.QtdeDiasPend_AqF = Me.QtdeDiasPend_AqF
-			If MyBase.IsColumnNull("Anexos_AqF") Then
-				MyBase.SetColumnNull("Anexos_AqF")
-			else
+			If Not MyBase.IsColumnNull("Anexos_AqF") Then
 				objAqFeriasInfo.Anexos_AqF = Me.Anexos_AqF
 			End If
 			objAqFeriasInfo.PagarAbono_AqF = Me.PagarAbono_AqF
 			objAqFeriasInfo.AntecipaDecTerc_AqF = Me.AntecipaDecTerc_AqF
 			objAqFeriasInfo.AbonoAntesDepois_AqF = Me.AbonoAntesDepois_AqF
 			objAqFeriasInfo.AbonoIntegral_AqF = Me.AbonoIntegral_AqF
-			If MyBase.IsColumnNull("QtdeDiasTotal_AqF") Then
-				MyBase.SetColumnNull("QtdeDiasTotal_AqF")
-			else
+			If Not MyBase.IsColumnNull("QtdeDiasTotal_AqF") Then
 				objAqFeriasInfo.QtdeDiasTotal_AqF = Me.QtdeDiasTotal_AqF
 			End If
-			If MyBase.IsColumnNull("DataCad_AqF") Then
-				MyBase.SetColumnNull("DataCad_AqF")
-			else
+			If Not MyBase.IsColumnNull("DataCad_AqF") Then
 				objAqFeriasInfo.DataCad_AqF = Me.DataCad_AqF
 			End If
-			If MyBase.IsColumnNull("UsrCad_AqF") Then
-				MyBase.SetColumnNull("UsrCad_AqF")
-			else
+			If Not MyBase.IsColumnNull("UsrCad_AqF") Then
 				objAqFeriasInfo.UsrCad_AqF = Me.UsrCad_AqF
 			End If
-			If MyBase.IsColumnNull("DataAlt_AqF") Then
-				MyBase.SetColumnNull("DataAlt_AqF")
-			else
+			If Not MyBase.IsColumnNull("DataAlt_AqF") Then
 				objAqFeriasInfo.DataAlt_AqF = Me.DataAlt_AqF
 			End If
-			If MyBase.IsColumnNull("UsrAlt_AqF") Then
-				MyBase.SetColumnNull("UsrAlt_AqF")
-			else
+			If Not MyBase.IsColumnNull("UsrAlt_AqF") Then
 				objAqFeriasInfo.UsrAlt_AqF = Me.UsrAlt_AqF
 			End If
 		End If

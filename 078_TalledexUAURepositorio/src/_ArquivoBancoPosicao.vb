@@ -644,14 +644,10 @@ Public Overridable Property s_Tamanho_abp() As String
 			objArquivoBancoPosicaoInfo.Banco_abp = Banco_abp
 			objArquivoBancoPosicaoInfo.DescricaoCampo_abp = DescricaoCampo_abp
 			' A NULL Registro_abp or Segmento_abp leaves that member of the info object unset.
-			If MyBase.IsColumnNull("Registro_abp") Then
-				MyBase.SetColumnNull("Registro_abp")
-			Else
+			If Not MyBase.IsColumnNull("Registro_abp") Then
 				objArquivoBancoPosicaoInfo.Registro_abp = Registro_abp
 			End If
-			If MyBase.IsColumnNull("Segmento_abp") Then
-				MyBase.SetColumnNull("Segmento_abp")
-			Else
+			If Not MyBase.IsColumnNull("Segmento_abp") Then
 				objArquivoBancoPosicaoInfo.Segmento_abp = Segmento_abp
 			End If
 			objArquivoBancoPosicaoInfo.PosicaoInicial_abp = PosicaoInicial_abp

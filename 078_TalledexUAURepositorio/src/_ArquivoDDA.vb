@@ -1800,40 +1800,26 @@ Public MustInherit Class _ArquivoDDA
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objArquivoDDAInfo.Id_dda = Me.Id_dda
-            If MyBase.IsColumnNull("Empresa_dda") Then
-                MyBase.SetColumnNull("Empresa_dda")
-            Else
+            If Not MyBase.IsColumnNull("Empresa_dda") Then
                 objArquivoDDAInfo.Empresa_dda = Me.Empresa_dda
             End If
-            If MyBase.IsColumnNull("Banco_dda") Then
-                MyBase.SetColumnNull("Banco_dda")
-            Else
+            If Not MyBase.IsColumnNull("Banco_dda") Then
                 objArquivoDDAInfo.Banco_dda = Me.Banco_dda
             End If
-            If MyBase.IsColumnNull("Conta_dda") Then
-                MyBase.SetColumnNull("Conta_dda")
-            Else
+            If Not MyBase.IsColumnNull("Conta_dda") Then
                 objArquivoDDAInfo.Conta_dda = Me.Conta_dda
             End If
-            If MyBase.IsColumnNull("UsrCad_dda") Then
-                MyBase.SetColumnNull("UsrCad_dda")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_dda") Then
                 objArquivoDDAInfo.UsrCad_dda = Me.UsrCad_dda
             End If
             objArquivoDDAInfo.DataCad_dda = Me.DataCad_dda
-            If MyBase.IsColumnNull("NomeArquivo_dda") Then
-                MyBase.SetColumnNull("NomeArquivo_dda")
-            Else
+            If Not MyBase.IsColumnNull("NomeArquivo_dda") Then
                 objArquivoDDAInfo.NomeArquivo_dda = Me.NomeArquivo_dda
             End If
-            If MyBase.IsColumnNull("LocalArquivo_dda") Then
-                MyBase.SetColumnNull("LocalArquivo_dda")
-            Else
+            If Not MyBase.IsColumnNull("LocalArquivo_dda") Then
                 objArquivoDDAInfo.LocalArquivo_dda = Me.LocalArquivo_dda
             End If
-            If MyBase.IsColumnNull("HeaderArquivo_dda") Then
-                MyBase.SetColumnNull("HeaderArquivo_dda")
-            Else
+            If Not MyBase.IsColumnNull("HeaderArquivo_dda") Then
                 objArquivoDDAInfo.HeaderArquivo_dda = Me.HeaderArquivo_dda
             End If
             objArquivoDDAInfo.Processamento_dda = Me.Processamento_dda

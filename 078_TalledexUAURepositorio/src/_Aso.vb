@@ -2260,55 +2260,35 @@ Public MustInherit Class _Aso
         If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF OrElse CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             i_Columnames.NumCapRH_Aso = Me.NumCapRH_Aso
             i_Columnames.DataEmissao_Aso = Me.DataEmissao_Aso
-            If Me.IsColumnNull("DataProxExame_Aso") Then
-            Me.SetColumnNull("DataProxExame_Aso")
-            Else
+            If Not Me.IsColumnNull("DataProxExame_Aso") Then
             i_Columnames.DataProxExame_Aso = Me.DataProxExame_Aso
             End If
-            If Me.IsColumnNull("UsrAlt_Aso") Then
-            Me.SetColumnNull("UsrAlt_Aso")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_Aso") Then
             i_Columnames.UsrAlt_Aso = Me.UsrAlt_Aso
             End If
-            If Me.IsColumnNull("DataAlt_Aso") Then
-            Me.SetColumnNull("DataAlt_Aso")
-            Else
+            If Not Me.IsColumnNull("DataAlt_Aso") Then
             i_Columnames.DataAlt_Aso = Me.DataAlt_Aso
             End If
-            If Me.IsColumnNull("Observacao_Aso") Then
-            Me.SetColumnNull("Observacao_Aso")
-            Else
+            If Not Me.IsColumnNull("Observacao_Aso") Then
             i_Columnames.Observacao_Aso = Me.Observacao_Aso
             End If
-            If Me.IsColumnNull("Anexos_Aso") Then
-            Me.SetColumnNull("Anexos_Aso")
-            Else
+            If Not Me.IsColumnNull("Anexos_Aso") Then
             i_Columnames.Anexos_Aso = Me.Anexos_Aso
             End If
             i_Columnames.TipoExame_Aso = Me.TipoExame_Aso
-            If Me.IsColumnNull("CRMMedico_Aso") Then
-            Me.SetColumnNull("CRMMedico_Aso")
-            Else
+            If Not Me.IsColumnNull("CRMMedico_Aso") Then
             i_Columnames.CRMMedico_Aso = Me.CRMMedico_Aso
             End If
-            If Me.IsColumnNull("UFMedico_Aso") Then
-            Me.SetColumnNull("UFMedico_Aso")
-            Else
+            If Not Me.IsColumnNull("UFMedico_Aso") Then
             i_Columnames.UFMedico_Aso = Me.UFMedico_Aso
             End If
-            If Me.IsColumnNull("Resultado_Aso") Then
-            Me.SetColumnNull("Resultado_Aso")
-            Else
+            If Not Me.IsColumnNull("Resultado_Aso") Then
             i_Columnames.Resultado_Aso = Me.Resultado_Aso
             End If
-            If Me.IsColumnNull("CRMRespPCMSO_Aso") Then
-            Me.SetColumnNull("CRMRespPCMSO_Aso")
-            Else
+            If Not Me.IsColumnNull("CRMRespPCMSO_Aso") Then
             i_Columnames.CRMRespPCMSO_Aso = Me.CRMRespPCMSO_Aso
             End If
-            If Me.IsColumnNull("UFRespPCMSO_Aso") Then
-            Me.SetColumnNull("UFRespPCMSO_Aso")
-            Else
+            If Not Me.IsColumnNull("UFRespPCMSO_Aso") Then
             i_Columnames.UFRespPCMSO_Aso = Me.UFRespPCMSO_Aso
             End If
             ' Num_Aso is copied last and unconditionally, so the returned info always carries

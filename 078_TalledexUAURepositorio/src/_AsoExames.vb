@@ -1739,29 +1739,19 @@ Public MustInherit Class _AsoExames
             objAsoExamesInfo.UsrAlt_eAso = Me.UsrAlt_eAso
             ' A null optional column is not copied, so the matching field on the returned
             ' object keeps its default value.
-            If Me.IsColumnNull(ColumnNames.CodTes_eAso) Then
-                Me.SetColumnNull(ColumnNames.CodTes_eAso)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodTes_eAso) Then
                 objAsoExamesInfo.CodTes_eAso = Me.CodTes_eAso
             End If
-            If Me.IsColumnNull(ColumnNames.TipoTabTes_eAso) Then
-                Me.SetColumnNull(ColumnNames.TipoTabTes_eAso)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoTabTes_eAso) Then
                 objAsoExamesInfo.TipoTabTes_eAso = Me.TipoTabTes_eAso
             End If
-            If Me.IsColumnNull(ColumnNames.OrdemExame_eAso) Then
-                Me.SetColumnNull(ColumnNames.OrdemExame_eAso)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.OrdemExame_eAso) Then
                 objAsoExamesInfo.OrdemExame_eAso = Me.OrdemExame_eAso
             End If
-            If Me.IsColumnNull(ColumnNames.IndicativoResultado_eAso) Then
-                Me.SetColumnNull(ColumnNames.IndicativoResultado_eAso)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.IndicativoResultado_eAso) Then
                 objAsoExamesInfo.IndicativoResultado_eAso = Me.IndicativoResultado_eAso
             End If
-            If Me.IsColumnNull(ColumnNames.Observacao_eAso) Then
-                Me.SetColumnNull(ColumnNames.Observacao_eAso)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Observacao_eAso) Then
                 objAsoExamesInfo.Observacao_eAso = Me.Observacao_eAso
             End If
         End If

@@ -986,24 +986,16 @@ End Function
 	    objInfo.NumSeq_mbAso = NumSeq_mbAso
 	    ' A null column is not copied into the info object, so the info field keeps whatever
 	    ' value a new AsoMonitBiologicaInfo starts with.
-	    If MyBase.IsColumnNull("CodAgenteQuimico_mbAso") Then
-	        MyBase.SetColumnNull("CodAgenteQuimico_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("CodAgenteQuimico_mbAso") Then
 	        objInfo.CodAgenteQuimico_mbAso = CodAgenteQuimico_mbAso
 	    End If
-	    If MyBase.IsColumnNull("TipoAgenteQuimico_mbAso") Then
-	        MyBase.SetColumnNull("TipoAgenteQuimico_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("TipoAgenteQuimico_mbAso") Then
 	        objInfo.TipoAgenteQuimico_mbAso = TipoAgenteQuimico_mbAso
 	    End If
-	    If MyBase.IsColumnNull("CodAnalise_mbAso") Then
-	        MyBase.SetColumnNull("CodAnalise_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("CodAnalise_mbAso") Then
 	        objInfo.CodAnalise_mbAso = CodAnalise_mbAso
 	    End If
-	    If MyBase.IsColumnNull("TipoTabCodAnal_mbAso") Then
-	        MyBase.SetColumnNull("TipoTabCodAnal_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("TipoTabCodAnal_mbAso") Then
 	        objInfo.TipoTabCodAnal_mbAso = TipoTabCodAnal_mbAso
 	    End If
 	    ' The byte columns are read without a null check.
@@ -1011,34 +1003,22 @@ End Function
 	    objInfo.ExpExcessiva_mbAso = ExpExcessiva_mbAso
 	    objInfo.OrdemExame_mbAso = OrdemExame_mbAso
 	    objInfo.IndResultado_mbAso = IndResultado_mbAso
-	    If MyBase.IsColumnNull("DataIniMonitoracao_mbAso") Then
-	        MyBase.SetColumnNull("DataIniMonitoracao_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("DataIniMonitoracao_mbAso") Then
 	        objInfo.DataIniMonitoracao_mbAso = DataIniMonitoracao_mbAso
 	    End If
-	    If MyBase.IsColumnNull("DataFimMonitoracao_mbAso") Then
-	        MyBase.SetColumnNull("DataFimMonitoracao_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("DataFimMonitoracao_mbAso") Then
 	        objInfo.DataFimMonitoracao_mbAso = DataFimMonitoracao_mbAso
 	    End If
-	    If MyBase.IsColumnNull("CRMRespMonitoracao_mbAso") Then
-	        MyBase.SetColumnNull("CRMRespMonitoracao_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("CRMRespMonitoracao_mbAso") Then
 	        objInfo.CRMRespMonitoracao_mbAso = CRMRespMonitoracao_mbAso
 	    End If
-	    If MyBase.IsColumnNull("UFRespMonitoracao_mbAso") Then
-	        MyBase.SetColumnNull("UFRespMonitoracao_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("UFRespMonitoracao_mbAso") Then
 	        objInfo.UFRespMonitoracao_mbAso = UFRespMonitoracao_mbAso
 	    End If
-	    If MyBase.IsColumnNull("DataAlt_mbAso") Then
-	        MyBase.SetColumnNull("DataAlt_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("DataAlt_mbAso") Then
 	        objInfo.DataAlt_mbAso = DataAlt_mbAso
 	    End If
-	    If MyBase.IsColumnNull("UsrAlt_mbAso") Then
-	        MyBase.SetColumnNull("UsrAlt_mbAso")
-	    Else
+	    If Not MyBase.IsColumnNull("UsrAlt_mbAso") Then
 	        objInfo.UsrAlt_mbAso = UsrAlt_mbAso
 	    End If
 

@@ -3346,68 +3346,44 @@ End Sub
 		objAtendimentoInfo.Status_atd = Status_atd
 		' NULL columns are checked before the typed getter is called. A NULL column leaves the
 		' Info field unassigned.
-		If IsColumnNull(_Atendimento.ColumnNames.DataFim_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.DataFim_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.DataFim_atd) Then
 				objAtendimentoInfo.DataFim_atd = DataFim_atd
 		End If
 		objAtendimentoInfo.CodPes_atd = CodPes_atd
 		objAtendimentoInfo.RetorAten_atd = RetorAten_atd
-		If IsColumnNull(_Atendimento.ColumnNames.Empresa_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.Empresa_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.Empresa_atd) Then
 				objAtendimentoInfo.Empresa_atd = Empresa_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.Obra_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.Obra_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.Obra_atd) Then
 				objAtendimentoInfo.Obra_atd = Obra_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.ProdUnid_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.ProdUnid_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.ProdUnid_atd) Then
 				objAtendimentoInfo.ProdUnid_atd = ProdUnid_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.NumPer_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.NumPer_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.NumPer_atd) Then
 				objAtendimentoInfo.NumPer_atd = NumPer_atd
 		End If
 		objAtendimentoInfo.DataPrevista_atd = DataPrevista_atd
 		objAtendimentoInfo.DataCad_atd = DataCad_atd
-		If IsColumnNull(_Atendimento.ColumnNames.ObsCancel_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.ObsCancel_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.ObsCancel_atd) Then
 				objAtendimentoInfo.ObsCancel_atd = ObsCancel_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.UsrCancel_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.UsrCancel_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.UsrCancel_atd) Then
 				objAtendimentoInfo.UsrCancel_atd = UsrCancel_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.NumVtwf_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.NumVtwf_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.NumVtwf_atd) Then
 				objAtendimentoInfo.NumVtwf_atd = NumVtwf_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.Anexos_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.Anexos_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.Anexos_atd) Then
 				objAtendimentoInfo.Anexos_atd = Anexos_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.Reincidente_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.Reincidente_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.Reincidente_atd) Then
 				objAtendimentoInfo.Reincidente_atd = Reincidente_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.VlrMaoObra_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.VlrMaoObra_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.VlrMaoObra_atd) Then
 				objAtendimentoInfo.VlrMaoObra_atd = VlrMaoObra_atd
 		End If
-		If IsColumnNull(_Atendimento.ColumnNames.Tipo_atd) Then
-				SetColumnNull(_Atendimento.ColumnNames.Tipo_atd)
-		Else
+		If Not IsColumnNull(_Atendimento.ColumnNames.Tipo_atd) Then
 				objAtendimentoInfo.Tipo_atd = Tipo_atd
 		End If
 

@@ -172,16 +172,12 @@ Partial Public Class _AtividadeEconomica
 
 			objInfo.Codigo_aec = Me.Codigo_aec
 			objInfo.Descricao_aec = Me.Descricao_aec
-			If Me.IsColumnNull("Complemento_aec") = True Then
-				Me.SetColumnNull("Complemento_aec")
-			Else
+			If Not Me.IsColumnNull("Complemento_aec") Then
 				objInfo.Complemento_aec = Me.Complemento_aec
 			End If
 			objInfo.DataCad_aec = Me.DataCad_aec
 			objInfo.UsrCad_aec = Me.UsrCad_aec
-			If Me.IsColumnNull("Anexos_aec") = True Then
-				Me.SetColumnNull("Anexos_aec")
-			Else
+			If Not Me.IsColumnNull("Anexos_aec") Then
 				objInfo.Anexos_aec = Me.Anexos_aec
 			End If
 

@@ -1280,9 +1280,7 @@ Public MustInherit Class _AtividadeReceitaBruta
         If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objAtividadeReceitaBrutaInfo.Codigo_arb = Codigo_arb
             objAtividadeReceitaBrutaInfo.Descr_arb = Descr_arb
-            If IsColumnNull("NCM_arb") Then
-              SetColumnNull("NCM_arb")
-            Else
+            If Not IsColumnNull("NCM_arb") Then
               objAtividadeReceitaBrutaInfo.NCM_arb = NCM_arb
             End If
             objAtividadeReceitaBrutaInfo.UsrCad_arb = UsrCad_arb

@@ -1432,16 +1432,12 @@ End Class
              ' For a null NumSeg_atvs or DataCad_atvs the info property is not assigned, so
              ' the typed getter is never read for a null value. All other columns are read
              ' through their typed getters unconditionally.
-             If Me.IsColumnNull("NumSeg_atvs") Then
-                 Me.SetColumnNull("NumSeg_atvs")
-             Else
+             If Not Me.IsColumnNull("NumSeg_atvs") Then
              objAtividadeShoppingInfo.NumSeg_atvs = Me.NumSeg_atvs
              End If
              objAtividadeShoppingInfo.Tipo_atvs = Me.Tipo_atvs
              objAtividadeShoppingInfo.AtInat_atvs = Me.AtInat_atvs
-             If Me.IsColumnNull("DataCad_atvs") Then
-                 Me.SetColumnNull("DataCad_atvs")
-             Else
+             If Not Me.IsColumnNull("DataCad_atvs") Then
              objAtividadeShoppingInfo.DataCad_atvs = Me.DataCad_atvs
              End If
              objAtividadeShoppingInfo.UsrCad_atvs = Me.UsrCad_atvs

@@ -2664,81 +2664,55 @@ Public MustInherit Class _AvalFornecedor
 
             ' A null column leaves the info field at its default; the null itself is not copied
             ' into the info object.
-            If IsColumnNull("DtFornec_AvalFor") Then
-                SetColumnNull("DtFornec_AvalFor")
-            Else
+            If Not IsColumnNull("DtFornec_AvalFor") Then
                 objAvalFornecedorInfo.DtFornec_AvalFor = DtFornec_AvalFor
             End If
 
-            If IsColumnNull("Doc_AvalFor") Then
-                SetColumnNull("Doc_AvalFor")
-            Else
+            If Not IsColumnNull("Doc_AvalFor") Then
                 objAvalFornecedorInfo.Doc_AvalFor = Doc_AvalFor
             End If
 
-            If IsColumnNull("NotaQualidade_AvalFor") Then
-                SetColumnNull("NotaQualidade_AvalFor")
-            Else
+            If Not IsColumnNull("NotaQualidade_AvalFor") Then
                 objAvalFornecedorInfo.NotaQualidade_AvalFor = NotaQualidade_AvalFor
             End If
 
-            If IsColumnNull("NotaPrazo_AvalFor") Then
-                SetColumnNull("NotaPrazo_AvalFor")
-            Else
+            If Not IsColumnNull("NotaPrazo_AvalFor") Then
                 objAvalFornecedorInfo.NotaPrazo_AvalFor = NotaPrazo_AvalFor
             End If
 
-            If IsColumnNull("NotaAtend_AvalFor") Then
-                SetColumnNull("NotaAtend_AvalFor")
-            Else
+            If Not IsColumnNull("NotaAtend_AvalFor") Then
                 objAvalFornecedorInfo.NotaAtend_AvalFor = NotaAtend_AvalFor
             End If
 
-            If IsColumnNull("Obs_AvalFor") Then
-                SetColumnNull("Obs_AvalFor")
-            Else
+            If Not IsColumnNull("Obs_AvalFor") Then
                 objAvalFornecedorInfo.Obs_AvalFor = Obs_AvalFor
             End If
 
-            If IsColumnNull("Resp_AvalFor") Then
-                SetColumnNull("Resp_AvalFor")
-            Else
+            If Not IsColumnNull("Resp_AvalFor") Then
                 objAvalFornecedorInfo.Resp_AvalFor = Resp_AvalFor
             End If
 
-            If IsColumnNull("NOtaMedia_AvalFor") Then
-                SetColumnNull("NOtaMedia_AvalFor")
-            Else
+            If Not IsColumnNull("NOtaMedia_AvalFor") Then
                 objAvalFornecedorInfo.NOtaMedia_AvalFor = NOtaMedia_AvalFor
             End If
 
-            If IsColumnNull("UsrCad_AvalFor") Then
-                SetColumnNull("UsrCad_AvalFor")
-            Else
+            If Not IsColumnNull("UsrCad_AvalFor") Then
                 objAvalFornecedorInfo.UsrCad_AvalFor = UsrCad_AvalFor
             End If
 
-            If IsColumnNull("DtCad_AvalFor") Then
-                SetColumnNull("DtCad_AvalFor")
-            Else
+            If Not IsColumnNull("DtCad_AvalFor") Then
                 objAvalFornecedorInfo.DtCad_AvalFor = DtCad_AvalFor
             End If
 
-            If IsColumnNull("UsrAltAvalFor") Then
-                SetColumnNull("UsrAltAvalFor")
-            Else
+            If Not IsColumnNull("UsrAltAvalFor") Then
                 objAvalFornecedorInfo.UsrAltAvalFor = UsrAltAvalFor
             End If
 
-            If IsColumnNull("DtAltAvalFor") Then
-                SetColumnNull("DtAltAvalFor")
-            Else
+            If Not IsColumnNull("DtAltAvalFor") Then
                 objAvalFornecedorInfo.DtAltAvalFor = DtAltAvalFor
             End If
 
-            If IsColumnNull("CodResp_AvalFor") Then
-                SetColumnNull("CodResp_AvalFor")
-            Else
+            If Not IsColumnNull("CodResp_AvalFor") Then
                 objAvalFornecedorInfo.CodResp_AvalFor = CodResp_AvalFor
             End If
 
@@ -2746,15 +2720,11 @@ Public MustInherit Class _AvalFornecedor
             ' check.
             objAvalFornecedorInfo.Emp_AvalFor = Emp_AvalFor
 
-            If IsColumnNull("Anexos_AvalFor") Then
-                SetColumnNull("Anexos_AvalFor")
-            Else
+            If Not IsColumnNull("Anexos_AvalFor") Then
                 objAvalFornecedorInfo.Anexos_AvalFor = Anexos_AvalFor
             End If
 
-            If IsColumnNull("Origem_AvalFor") Then
-                SetColumnNull("Origem_AvalFor")
-            Else
+            If Not IsColumnNull("Origem_AvalFor") Then
                 objAvalFornecedorInfo.Origem_AvalFor = Origem_AvalFor
             End If
 
@@ -2762,21 +2732,15 @@ Public MustInherit Class _AvalFornecedor
 
             objAvalFornecedorInfo.Parcela_AvalFor = Parcela_AvalFor
 
-            If IsColumnNull("CodObr_AvalFor") Then
-                SetColumnNull("CodObr_AvalFor")
-            Else
+            If Not IsColumnNull("CodObr_AvalFor") Then
                 objAvalFornecedorInfo.CodObr_AvalFor = CodObr_AvalFor
             End If
 
-            If IsColumnNull("ProcCont_AvalFor") Then
-                SetColumnNull("ProcCont_AvalFor")
-            Else
+            If Not IsColumnNull("ProcCont_AvalFor") Then
                 objAvalFornecedorInfo.ProcCont_AvalFor = ProcCont_AvalFor
             End If
 
-            If IsColumnNull("ParcMed_AvalFor") Then
-                SetColumnNull("ParcMed_AvalFor")
-            Else
+            If Not IsColumnNull("ParcMed_AvalFor") Then
                 objAvalFornecedorInfo.ParcMed_AvalFor = ParcMed_AvalFor
             End If
 

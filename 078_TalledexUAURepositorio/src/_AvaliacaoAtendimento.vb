@@ -498,9 +498,7 @@ Public MustInherit Class _AvaliacaoAtendimento
 			objInfoDados.Avaliacao_aa = Me.Avaliacao_aa
 
 			' When Descr_aa is null, the returned object's Descr_aa is left unassigned.
-			if MyBase.IsColumnNull("Descr_aa") then
-				MyBase.SetColumnNull("Descr_aa")
-			else
+			If Not MyBase.IsColumnNull("Descr_aa") Then
 				objInfoDados.Descr_aa = Me.Descr_aa
 			end if
 

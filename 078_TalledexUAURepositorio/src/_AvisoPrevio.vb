@@ -2375,24 +2375,16 @@ End Property
             objAvisoPrevioInfo.TipoAviso_AvPr = Me.TipoAviso_AvPr
             ' For the four nullable columns, a NULL leaves the matching info property at its
             ' default instead of reading the typed getter.
-            If (MyBase.IsColumnNull("Observacao_AvPr")) Then
-                MyBase.SetColumnNull("Observacao_AvPr")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_AvPr") Then
                 objAvisoPrevioInfo.Observacao_AvPr = Me.Observacao_AvPr
             End If
-            If (MyBase.IsColumnNull("DataCanc_AvPr")) Then
-                MyBase.SetColumnNull("DataCanc_AvPr")
-            Else
+            If Not MyBase.IsColumnNull("DataCanc_AvPr") Then
                 objAvisoPrevioInfo.DataCanc_AvPr = Me.DataCanc_AvPr
             End If
-            If (MyBase.IsColumnNull("ObservCanc_AvPr")) Then
-                MyBase.SetColumnNull("ObservCanc_AvPr")
-            Else
+            If Not MyBase.IsColumnNull("ObservCanc_AvPr") Then
                 objAvisoPrevioInfo.ObservCanc_AvPr = Me.ObservCanc_AvPr
             End If
-            If (MyBase.IsColumnNull("MotivCanc_AvPr")) Then
-                MyBase.SetColumnNull("MotivCanc_AvPr")
-            Else
+            If Not MyBase.IsColumnNull("MotivCanc_AvPr") Then
                 objAvisoPrevioInfo.MotivCanc_AvPr = Me.MotivCanc_AvPr
             End If
             objAvisoPrevioInfo.DataAlt_AvPr = Me.DataAlt_AvPr

@@ -1570,30 +1570,20 @@ End Class
         ' row. Then the returned object keeps its defaults.
         If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objBairroInfo.Num_brr = Me.Num_brr
-            If Me.IsColumnNull(ColumnNames.NumCid_brr) Then
-                SetColumnNull(ColumnNames.NumCid_brr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumCid_brr) Then
                 objBairroInfo.NumCid_brr = Me.NumCid_brr
             End If
-            If Me.IsColumnNull(ColumnNames.Desc_brr) Then
-                SetColumnNull(ColumnNames.Desc_brr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Desc_brr) Then
                 objBairroInfo.Desc_brr = Me.Desc_brr
             End If
-            If Me.IsColumnNull(ColumnNames.UsrCad_brr) Then
-                SetColumnNull(ColumnNames.UsrCad_brr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_brr) Then
                 objBairroInfo.UsrCad_brr = Me.UsrCad_brr
             End If
-            If Me.IsColumnNull(ColumnNames.DataCad_brr) Then
-                SetColumnNull(ColumnNames.DataCad_brr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCad_brr) Then
                 objBairroInfo.DataCad_brr = Me.DataCad_brr
             End If
             objBairroInfo.AtInat_brr = Me.AtInat_brr
-            If Me.IsColumnNull(ColumnNames.CodigoDNE_brr) Then
-                SetColumnNull(ColumnNames.CodigoDNE_brr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodigoDNE_brr) Then
                 objBairroInfo.CodigoDNE_brr = Me.CodigoDNE_brr
             End If
         End If

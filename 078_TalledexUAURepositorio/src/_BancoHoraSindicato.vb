@@ -1886,9 +1886,7 @@ Public MustInherit Class _BancoHoraSindicato
 
             ' A NULL column is not copied, so the returned info keeps its own default for that
             ' field.
-            If MyBase.IsColumnNull(_BancoHoraSindicato.ColumnNames.DataTermino_bhs) Then
-                MyBase.SetColumnNull(_BancoHoraSindicato.ColumnNames.DataTermino_bhs)
-            Else
+            If Not MyBase.IsColumnNull(_BancoHoraSindicato.ColumnNames.DataTermino_bhs) Then
                 objReturn.DataTermino_bhs = Me.DataTermino_bhs
             End If
 
@@ -1897,16 +1895,12 @@ Public MustInherit Class _BancoHoraSindicato
             objReturn.DataCad_bhs = Me.DataCad_bhs
 
 
-            If MyBase.IsColumnNull(_BancoHoraSindicato.ColumnNames.UsrAlt_bhs) Then
-                MyBase.SetColumnNull(_BancoHoraSindicato.ColumnNames.UsrAlt_bhs)
-            Else
+            If Not MyBase.IsColumnNull(_BancoHoraSindicato.ColumnNames.UsrAlt_bhs) Then
                 objReturn.UsrAlt_bhs = Me.UsrAlt_bhs
             End If
 
 
-            If MyBase.IsColumnNull(_BancoHoraSindicato.ColumnNames.DataAlt_bhs) Then
-                MyBase.SetColumnNull(_BancoHoraSindicato.ColumnNames.DataAlt_bhs)
-            Else
+            If Not MyBase.IsColumnNull(_BancoHoraSindicato.ColumnNames.DataAlt_bhs) Then
                 objReturn.DataAlt_bhs = Me.DataAlt_bhs
             End If
 

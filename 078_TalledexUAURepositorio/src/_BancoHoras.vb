@@ -919,21 +919,15 @@ Public MustInherit Class _BancoHoras
             objBancoHorasInfo.Descricao_bch = Me.Descricao_bch
             objBancoHorasInfo.InicioVigencia_bch = Me.InicioVigencia_bch
             ' For a null column the info field is not assigned, so it keeps its default value.
-            If Me.IsColumnNull("TerminoVigencia_bch") Then
-                Me.SetColumnNull(ColumnNames.TerminoVigencia_bch)
-            Else
+            If Not Me.IsColumnNull("TerminoVigencia_bch") Then
                 objBancoHorasInfo.TerminoVigencia_bch = Me.TerminoVigencia_bch
             End If
             objBancoHorasInfo.LimiteHora_bch = Me.LimiteHora_bch
-            If Me.IsColumnNull("QtdeLimiteSaldo_bch") Then
-                Me.SetColumnNull(ColumnNames.QtdeLimiteSaldo_bch)
-            Else
+            If Not Me.IsColumnNull("QtdeLimiteSaldo_bch") Then
                 objBancoHorasInfo.QtdeLimiteSaldo_bch = Me.QtdeLimiteSaldo_bch
             End If
             objBancoHorasInfo.LancAviso_bch = Me.LancAviso_bch
-            If Me.IsColumnNull("Anexos_bch") Then
-                Me.SetColumnNull(ColumnNames.Anexos_bch)
-            Else
+            If Not Me.IsColumnNull("Anexos_bch") Then
                 objBancoHorasInfo.Anexos_bch = Me.Anexos_bch
             End If
             objBancoHorasInfo.ProvDescSaldoInfo_bch = Me.ProvDescSaldoInfo_bch
@@ -942,14 +936,10 @@ Public MustInherit Class _BancoHoras
             objBancoHorasInfo.ProvDescDesconto_bch = Me.ProvDescDesconto_bch
             objBancoHorasInfo.UsrCad_bch = Me.UsrCad_bch
             objBancoHorasInfo.DataCad_bch = Me.DataCad_bch
-            If Me.IsColumnNull("UsrAlt_bch") Then
-                Me.SetColumnNull(ColumnNames.UsrAlt_bch)
-            Else
+            If Not Me.IsColumnNull("UsrAlt_bch") Then
                 objBancoHorasInfo.UsrAlt_bch = Me.UsrAlt_bch
             End If
-            If Me.IsColumnNull("DataAlt_bch") Then
-                Me.SetColumnNull(ColumnNames.DataAlt_bch)
-            Else
+            If Not Me.IsColumnNull("DataAlt_bch") Then
                 objBancoHorasInfo.DataAlt_bch = Me.DataAlt_bch
             End If
         End If

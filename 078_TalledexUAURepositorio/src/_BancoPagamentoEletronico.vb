@@ -604,9 +604,7 @@ Public MustInherit Class _BancoPagamentoEletronico
             objBancoPagamentoEletronicoInfo.Banco_bpe = Me.Banco_bpe
             objBancoPagamentoEletronicoInfo.Numero_bpe = Me.Numero_bpe
             ' When Anexos_bpe is null, the returned info's Anexos_bpe is not assigned.
-            If Me.IsColumnNull("Anexos_bpe") Then
-                Me.SetColumnNull("Anexos_bpe")
-            Else
+            If Not Me.IsColumnNull("Anexos_bpe") Then
                 objBancoPagamentoEletronicoInfo.Anexos_bpe = Me.Anexos_bpe
             End If
             objBancoPagamentoEletronicoInfo.CNAB_bpe = Me.CNAB_bpe

@@ -1340,27 +1340,19 @@ Public MustInherit Class _Bancos
 
 			' A null column is not copied into the returned object, so that field of
 			' objBancosInfo keeps the value a new BancosInfo starts with.
-			If IsColumnNull("Obs_banco") Then
-				MyBase.SetColumnNull("Obs_banco")
-			Else
+			If Not IsColumnNull("Obs_banco") Then
 				objBancosInfo.Obs_banco = Obs_banco
 			End If
 
-			If IsColumnNull("Digito_banco") Then
-				MyBase.SetColumnNull("Digito_banco")
-			Else
+			If Not IsColumnNull("Digito_banco") Then
 				objBancosInfo.Digito_banco = Digito_banco
 			End If
 
-			If IsColumnNull("Anexos_banco") Then
-				MyBase.SetColumnNull("Anexos_banco")
-			Else
+			If Not IsColumnNull("Anexos_banco") Then
 				objBancosInfo.Anexos_banco = Anexos_banco
 			End If
 
-			If IsColumnNull("PrazoCompRec_banco") Then
-				MyBase.SetColumnNull("PrazoCompRec_banco")
-			Else
+			If Not IsColumnNull("PrazoCompRec_banco") Then
 				objBancosInfo.PrazoCompRec_banco = PrazoCompRec_banco
 			End If
 

@@ -2035,9 +2035,7 @@ Public MustInherit Class _BlocoEmpreend
             objBlocoEmpreendInfo.Descricao_Bloco = Descricao_Bloco
             ' A null Anexos_Bloco leaves the info's field at its default. The other columns are
             ' read through the typed getters.
-            If IsColumnNull("Anexos_Bloco") Then
-                SetColumnNull("Anexos_Bloco")
-            Else
+            If Not IsColumnNull("Anexos_Bloco") Then
                 objBlocoEmpreendInfo.Anexos_Bloco = Anexos_Bloco
             End If
             objBlocoEmpreendInfo.DataInicio_Bloco = DataInicio_Bloco

@@ -401,216 +401,136 @@ objBoletoInfoKey.Banco_Bol = objBoletoInfo.Banco_Bol
             ' Pattern for each optional column below. When the column is null in the current
             ' row, the value is not copied, so the returned object keeps its own default for
             ' that field.
-            If MyBase.IsColumnNull("LocalPgto_Bol") Then
-                MyBase.SetColumnNull("LocalPgto_Bol")
-            Else
+            If Not MyBase.IsColumnNull("LocalPgto_Bol") Then
                 objBoletoInfo.LocalPgto_Bol = Me.LocalPgto_Bol
             End If
-            If MyBase.IsColumnNull("NumDoc_Bol") Then
-                MyBase.SetColumnNull("NumDoc_Bol")
-            Else
+            If Not MyBase.IsColumnNull("NumDoc_Bol") Then
                 objBoletoInfo.NumDoc_Bol = Me.NumDoc_Bol
             End If
-            If MyBase.IsColumnNull("Aceite_Bol") Then
-                MyBase.SetColumnNull("Aceite_Bol")
-            Else
+            If Not MyBase.IsColumnNull("Aceite_Bol") Then
                 objBoletoInfo.Aceite_Bol = Me.Aceite_Bol
             End If
-            If MyBase.IsColumnNull("Especie_Bol") Then
-                MyBase.SetColumnNull("Especie_Bol")
-            Else
+            If Not MyBase.IsColumnNull("Especie_Bol") Then
                 objBoletoInfo.Especie_Bol = Me.Especie_Bol
             End If
-            If MyBase.IsColumnNull("Carteira_Bol") Then
-                MyBase.SetColumnNull("Carteira_Bol")
-            Else
+            If Not MyBase.IsColumnNull("Carteira_Bol") Then
                 objBoletoInfo.Carteira_Bol = Me.Carteira_Bol
             End If
-            If MyBase.IsColumnNull("EspecieDoc_Bol") Then
-                MyBase.SetColumnNull("EspecieDoc_Bol")
-            Else
+            If Not MyBase.IsColumnNull("EspecieDoc_Bol") Then
                 objBoletoInfo.EspecieDoc_Bol = Me.EspecieDoc_Bol
             End If
-            If MyBase.IsColumnNull("AgCodCed_Bol") Then
-                MyBase.SetColumnNull("AgCodCed_Bol")
-            Else
+            If Not MyBase.IsColumnNull("AgCodCed_Bol") Then
                 objBoletoInfo.AgCodCed_Bol = Me.AgCodCed_Bol
             End If
-            If MyBase.IsColumnNull("NossoNum_Bol") Then
-                MyBase.SetColumnNull("NossoNum_Bol")
-            Else
+            If Not MyBase.IsColumnNull("NossoNum_Bol") Then
                 objBoletoInfo.NossoNum_Bol = Me.NossoNum_Bol
             End If
-            If MyBase.IsColumnNull("ValDesconto_Bol") Then
-                MyBase.SetColumnNull("ValDesconto_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValDesconto_Bol") Then
                 objBoletoInfo.ValDesconto_Bol = Me.ValDesconto_Bol
             End If
-            If MyBase.IsColumnNull("ValDeducao_Bol") Then
-                MyBase.SetColumnNull("ValDeducao_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValDeducao_Bol") Then
                 objBoletoInfo.ValDeducao_Bol = Me.ValDeducao_Bol
             End If
-            If MyBase.IsColumnNull("ValMoraMulta_Bol") Then
-                MyBase.SetColumnNull("ValMoraMulta_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValMoraMulta_Bol") Then
                 objBoletoInfo.ValMoraMulta_Bol = Me.ValMoraMulta_Bol
             End If
-            If MyBase.IsColumnNull("ValAcrescimo_Bol") Then
-                MyBase.SetColumnNull("ValAcrescimo_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValAcrescimo_Bol") Then
                 objBoletoInfo.ValAcrescimo_Bol = Me.ValAcrescimo_Bol
             End If
-            If MyBase.IsColumnNull("ValCobrado_Bol") Then
-                MyBase.SetColumnNull("ValCobrado_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValCobrado_Bol") Then
                 objBoletoInfo.ValCobrado_Bol = Me.ValCobrado_Bol
             End If
-            If MyBase.IsColumnNull("ValDoc_Bol") Then
-                MyBase.SetColumnNull("ValDoc_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValDoc_Bol") Then
                 objBoletoInfo.ValDoc_Bol = Me.ValDoc_Bol
             End If
-            If MyBase.IsColumnNull("Instrucao_Bol") Then
-                MyBase.SetColumnNull("Instrucao_Bol")
-            Else
+            If Not MyBase.IsColumnNull("Instrucao_Bol") Then
                 objBoletoInfo.Instrucao_Bol = Me.Instrucao_Bol
             End If
-            If MyBase.IsColumnNull("CampoLivre_Bol") Then
-                MyBase.SetColumnNull("CampoLivre_Bol")
-            Else
+            If Not MyBase.IsColumnNull("CampoLivre_Bol") Then
                 objBoletoInfo.CampoLivre_Bol = Me.CampoLivre_Bol
             End If
-            If MyBase.IsColumnNull("DataCorrecao_Bol") Then
-                MyBase.SetColumnNull("DataCorrecao_Bol")
-            Else
+            If Not MyBase.IsColumnNull("DataCorrecao_Bol") Then
                 objBoletoInfo.DataCorrecao_Bol = Me.DataCorrecao_Bol
             End If
-            If MyBase.IsColumnNull("UsoBanco_Bol") Then
-                MyBase.SetColumnNull("UsoBanco_Bol")
-            Else
+            If Not MyBase.IsColumnNull("UsoBanco_Bol") Then
                 objBoletoInfo.UsoBanco_Bol = Me.UsoBanco_Bol
             End If
             ' ClienteVen_Bol and DataVenc_bol are read without a null check.
             objBoletoInfo.ClienteVen_Bol = Me.ClienteVen_Bol
             objBoletoInfo.DataVenc_bol = Me.DataVenc_bol
-            If MyBase.IsColumnNull("ValDiaAtraso_Bol") Then
-                MyBase.SetColumnNull("ValDiaAtraso_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValDiaAtraso_Bol") Then
                 objBoletoInfo.ValDiaAtraso_Bol = Me.ValDiaAtraso_Bol
             End If
-            If MyBase.IsColumnNull("ValMultaAtraso_Bol") Then
-                MyBase.SetColumnNull("ValMultaAtraso_Bol")
-            Else
+            If Not MyBase.IsColumnNull("ValMultaAtraso_Bol") Then
                 objBoletoInfo.ValMultaAtraso_Bol = Me.ValMultaAtraso_Bol
             End If
-            If MyBase.IsColumnNull("Empresa_bol") Then
-                MyBase.SetColumnNull("Empresa_bol")
-            Else
+            If Not MyBase.IsColumnNull("Empresa_bol") Then
                 objBoletoInfo.Empresa_bol = Me.Empresa_bol
             End If
-            If MyBase.IsColumnNull("ContaBanco_bol") Then
-                MyBase.SetColumnNull("ContaBanco_bol")
-            Else
+            If Not MyBase.IsColumnNull("ContaBanco_bol") Then
                 objBoletoInfo.ContaBanco_bol = Me.ContaBanco_bol
             End If
             ' BoletoParcial_bol is read without a null check.
             objBoletoInfo.BoletoParcial_bol = Me.BoletoParcial_bol
-            If MyBase.IsColumnNull("InstrucaoImp_bol") Then
-                MyBase.SetColumnNull("InstrucaoImp_bol")
-            Else
+            If Not MyBase.IsColumnNull("InstrucaoImp_bol") Then
                 objBoletoInfo.InstrucaoImp_bol = Me.InstrucaoImp_bol
             End If
-            If MyBase.IsColumnNull("LinhaDigitavel_Bol") Then
-                MyBase.SetColumnNull("LinhaDigitavel_Bol")
-            Else
+            If Not MyBase.IsColumnNull("LinhaDigitavel_Bol") Then
                 objBoletoInfo.LinhaDigitavel_Bol = Me.LinhaDigitavel_Bol
             End If
-            If MyBase.IsColumnNull("DataAlt_Bol") Then
-                MyBase.SetColumnNull("DataAlt_Bol")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_Bol") Then
                 objBoletoInfo.DataAlt_Bol = Me.DataAlt_Bol
             End If
-            If MyBase.IsColumnNull("CedenteRemessa_bol") Then
-                MyBase.SetColumnNull("CedenteRemessa_bol")
-            Else
+            If Not MyBase.IsColumnNull("CedenteRemessa_bol") Then
                 objBoletoInfo.CedenteRemessa_bol = Me.CedenteRemessa_bol
             End If
             ' EnviaPorEmail_bol is read without a null check.
             objBoletoInfo.EnviaPorEmail_bol = Me.EnviaPorEmail_bol
-            If MyBase.IsColumnNull("DataEnvioPorEmail_bol") Then
-                MyBase.SetColumnNull("DataEnvioPorEmail_bol")
-            Else
+            If Not MyBase.IsColumnNull("DataEnvioPorEmail_bol") Then
                 objBoletoInfo.DataEnvioPorEmail_bol = Me.DataEnvioPorEmail_bol
             End If
-            If MyBase.IsColumnNull("TipoCobranca_bol") Then
-                MyBase.SetColumnNull("TipoCobranca_bol")
-            Else
+            If Not MyBase.IsColumnNull("TipoCobranca_bol") Then
                 objBoletoInfo.TipoCobranca_bol = Me.TipoCobranca_bol
             End If
-            If MyBase.IsColumnNull("DataReenvioPorEmail_bol") Then
-                MyBase.SetColumnNull("DataReenvioPorEmail_bol")
-            Else
+            If Not MyBase.IsColumnNull("DataReenvioPorEmail_bol") Then
                 objBoletoInfo.DataReenvioPorEmail_bol = Me.DataReenvioPorEmail_bol
             End If
-            If MyBase.IsColumnNull("EmpresaPcb_bol") Then
-                MyBase.SetColumnNull("EmpresaPcb_bol")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaPcb_bol") Then
                 objBoletoInfo.EmpresaPcb_bol = Me.EmpresaPcb_bol
             End If
-            If MyBase.IsColumnNull("NumPcb_bol") Then
-                MyBase.SetColumnNull("NumPcb_bol")
-            Else
+            If Not MyBase.IsColumnNull("NumPcb_bol") Then
                 objBoletoInfo.NumPcb_bol = Me.NumPcb_bol
             End If
             ' Origem_bol is read without a null check.
             objBoletoInfo.Origem_bol = Me.Origem_bol
-            If MyBase.IsColumnNull("Agencia_bol") Then
-                MyBase.SetColumnNull("Agencia_bol")
-            Else
+            If Not MyBase.IsColumnNull("Agencia_bol") Then
                 objBoletoInfo.Agencia_bol = Me.Agencia_bol
             End If
-            If MyBase.IsColumnNull("Convenio_bol") Then
-                MyBase.SetColumnNull("Convenio_bol")
-            Else
+            If Not MyBase.IsColumnNull("Convenio_bol") Then
                 objBoletoInfo.Convenio_bol = Me.Convenio_bol
             End If
-            If MyBase.IsColumnNull("TipoInsc_bol") Then
-                MyBase.SetColumnNull("TipoInsc_bol")
-            Else
+            If Not MyBase.IsColumnNull("TipoInsc_bol") Then
                 objBoletoInfo.TipoInsc_bol = Me.TipoInsc_bol
             End If
-            If MyBase.IsColumnNull("CGC_bol") Then
-                MyBase.SetColumnNull("CGC_bol")
-            Else
+            If Not MyBase.IsColumnNull("CGC_bol") Then
                 objBoletoInfo.CGC_bol = Me.CGC_bol
             End If
             ' RegistroOnLine_Bol and OrigemBoleto_bol are read without a null check.
             objBoletoInfo.RegistroOnLine_Bol = Me.RegistroOnLine_Bol
             objBoletoInfo.OrigemBoleto_bol = Me.OrigemBoleto_bol
-            If MyBase.IsColumnNull("Ididc_bol") Then
-                MyBase.SetColumnNull("Ididc_bol")
-            Else
+            If Not MyBase.IsColumnNull("Ididc_bol") Then
                 objBoletoInfo.Ididc_bol = Me.Ididc_bol
             End If
-            If MyBase.IsColumnNull("BoletoBase64_bol") Then
-                MyBase.SetColumnNull("BoletoBase64_bol")
-            Else
+            If Not MyBase.IsColumnNull("BoletoBase64_bol") Then
                 objBoletoInfo.BoletoBase64_bol = Me.BoletoBase64_bol
             End If
-            If MyBase.IsColumnNull("IdUnicoIntermediario_bol") Then
-                MyBase.SetColumnNull("IdUnicoIntermediario_bol")
-            Else
+            If Not MyBase.IsColumnNull("IdUnicoIntermediario_bol") Then
                 objBoletoInfo.IdUnicoIntermediario_bol = Me.IdUnicoIntermediario_bol
             End If
-            If MyBase.IsColumnNull("CodigoDeBarras_Bol") Then
-                MyBase.SetColumnNull("CodigoDeBarras_Bol")
-            Else
+            If Not MyBase.IsColumnNull("CodigoDeBarras_Bol") Then
                 objBoletoInfo.CodigoDeBarras_Bol = Me.CodigoDeBarras_Bol
             End If
-            If MyBase.IsColumnNull("IdUnicoCancelamento_bol") Then
-                MyBase.SetColumnNull("IdUnicoCancelamento_bol")
-            Else
+            If Not MyBase.IsColumnNull("IdUnicoCancelamento_bol") Then
                 objBoletoInfo.IdUnicoCancelamento_bol = Me.IdUnicoCancelamento_bol
             End If
         End If

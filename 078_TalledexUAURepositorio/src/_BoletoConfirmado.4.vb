@@ -371,235 +371,145 @@ Partial Public MustInherit Class _BoletoConfirmado
             objBoletoConfirmadoInfo.Banco_Bol = Me.Banco_Bol
             objBoletoConfirmadoInfo.Num_Bol = Me.Num_Bol
             ' A null column leaves the matching info field unassigned.
-            If Me.IsColumnNull("NumDoc_Bol") Then
-                Me.SetColumnNull("NumDoc_Bol")
-            Else
+            If Not Me.IsColumnNull("NumDoc_Bol") Then
                 objBoletoConfirmadoInfo.NumDoc_Bol = Me.NumDoc_Bol
             End If
-            If Me.IsColumnNull("Aceite_Bol") Then
-                Me.SetColumnNull("Aceite_Bol")
-            Else
+            If Not Me.IsColumnNull("Aceite_Bol") Then
                 objBoletoConfirmadoInfo.Aceite_Bol = Me.Aceite_Bol
             End If
-            If Me.IsColumnNull("Especie_Bol") Then
-                Me.SetColumnNull("Especie_Bol")
-            Else
+            If Not Me.IsColumnNull("Especie_Bol") Then
                 objBoletoConfirmadoInfo.Especie_Bol = Me.Especie_Bol
             End If
-            If Me.IsColumnNull("Carteira_Bol") Then
-                Me.SetColumnNull("Carteira_Bol")
-            Else
+            If Not Me.IsColumnNull("Carteira_Bol") Then
                 objBoletoConfirmadoInfo.Carteira_Bol = Me.Carteira_Bol
             End If
-            If Me.IsColumnNull("EspecieDoc_Bol") Then
-                Me.SetColumnNull("EspecieDoc_Bol")
-            Else
+            If Not Me.IsColumnNull("EspecieDoc_Bol") Then
                 objBoletoConfirmadoInfo.EspecieDoc_Bol = Me.EspecieDoc_Bol
             End If
-            If Me.IsColumnNull("AgCodCed_Bol") Then
-                Me.SetColumnNull("AgCodCed_Bol")
-            Else
+            If Not Me.IsColumnNull("AgCodCed_Bol") Then
                 objBoletoConfirmadoInfo.AgCodCed_Bol = Me.AgCodCed_Bol
             End If
-            If Me.IsColumnNull("NossoNum_Bol") Then
-                Me.SetColumnNull("NossoNum_Bol")
-            Else
+            If Not Me.IsColumnNull("NossoNum_Bol") Then
                 objBoletoConfirmadoInfo.NossoNum_Bol = Me.NossoNum_Bol
             End If
-            If Me.IsColumnNull("ValDesconto_Bol") Then
-                Me.SetColumnNull("ValDesconto_Bol")
-            Else
+            If Not Me.IsColumnNull("ValDesconto_Bol") Then
                 objBoletoConfirmadoInfo.ValDesconto_Bol = Me.ValDesconto_Bol
             End If
-            If Me.IsColumnNull("ValDeducao_Bol") Then
-                Me.SetColumnNull("ValDeducao_Bol")
-            Else
+            If Not Me.IsColumnNull("ValDeducao_Bol") Then
                 objBoletoConfirmadoInfo.ValDeducao_Bol = Me.ValDeducao_Bol
             End If
-            If Me.IsColumnNull("ValMoraMulta_Bol") Then
-                Me.SetColumnNull("ValMoraMulta_Bol")
-            Else
+            If Not Me.IsColumnNull("ValMoraMulta_Bol") Then
                 objBoletoConfirmadoInfo.ValMoraMulta_Bol = Me.ValMoraMulta_Bol
             End If
-            If Me.IsColumnNull("ValAcrescimo_Bol") Then
-                Me.SetColumnNull("ValAcrescimo_Bol")
-            Else
+            If Not Me.IsColumnNull("ValAcrescimo_Bol") Then
                 objBoletoConfirmadoInfo.ValAcrescimo_Bol = Me.ValAcrescimo_Bol
             End If
-            If Me.IsColumnNull("ValCobrado_Bol") Then
-                Me.SetColumnNull("ValCobrado_Bol")
-            Else
+            If Not Me.IsColumnNull("ValCobrado_Bol") Then
                 objBoletoConfirmadoInfo.ValCobrado_Bol = Me.ValCobrado_Bol
             End If
-            If Me.IsColumnNull("ValDoc_Bol") Then
-                Me.SetColumnNull("ValDoc_Bol")
-            Else
+            If Not Me.IsColumnNull("ValDoc_Bol") Then
                 objBoletoConfirmadoInfo.ValDoc_Bol = Me.ValDoc_Bol
             End If
-            If Me.IsColumnNull("DataCorrecao_Bol") Then
-                Me.SetColumnNull("DataCorrecao_Bol")
-            Else
+            If Not Me.IsColumnNull("DataCorrecao_Bol") Then
                 objBoletoConfirmadoInfo.DataCorrecao_Bol = Me.DataCorrecao_Bol
             End If
-            If Me.IsColumnNull("UsoBanco_Bol") Then
-                Me.SetColumnNull("UsoBanco_Bol")
-            Else
+            If Not Me.IsColumnNull("UsoBanco_Bol") Then
                 objBoletoConfirmadoInfo.UsoBanco_Bol = Me.UsoBanco_Bol
             End If
-            If Me.IsColumnNull("ClienteVen_Bol") Then
-                Me.SetColumnNull("ClienteVen_Bol")
-            Else
+            If Not Me.IsColumnNull("ClienteVen_Bol") Then
                 objBoletoConfirmadoInfo.ClienteVen_Bol = Me.ClienteVen_Bol
             End If
-            If Me.IsColumnNull("Empresa_Bol") Then
-                Me.SetColumnNull("Empresa_Bol")
-            Else
+            If Not Me.IsColumnNull("Empresa_Bol") Then
                 objBoletoConfirmadoInfo.Empresa_Bol = Me.Empresa_Bol
             End If
-            If Me.IsColumnNull("ContaBanco_Bol") Then
-                Me.SetColumnNull("ContaBanco_Bol")
-            Else
+            If Not Me.IsColumnNull("ContaBanco_Bol") Then
                 objBoletoConfirmadoInfo.ContaBanco_Bol = Me.ContaBanco_Bol
             End If
-            If Me.IsColumnNull("BoletoParcial_Bol") Then
-                Me.SetColumnNull("BoletoParcial_Bol")
-            Else
+            If Not Me.IsColumnNull("BoletoParcial_Bol") Then
                 objBoletoConfirmadoInfo.BoletoParcial_Bol = Me.BoletoParcial_Bol
             End If
-            If Me.IsColumnNull("LinhaDigitavel_Bol") Then
-                Me.SetColumnNull("LinhaDigitavel_Bol")
-            Else
+            If Not Me.IsColumnNull("LinhaDigitavel_Bol") Then
                 objBoletoConfirmadoInfo.LinhaDigitavel_Bol = Me.LinhaDigitavel_Bol
             End If
-            If Me.IsColumnNull("DataEmis_Bol") Then
-                Me.SetColumnNull("DataEmis_Bol")
-            Else
+            If Not Me.IsColumnNull("DataEmis_Bol") Then
                 objBoletoConfirmadoInfo.DataEmis_Bol = Me.DataEmis_Bol
             End If
             objBoletoConfirmadoInfo.DataGera_Bol = Me.DataGera_Bol
-            If Me.IsColumnNull("NumArq_Bol") Then
-                Me.SetColumnNull("NumArq_Bol")
-            Else
+            If Not Me.IsColumnNull("NumArq_Bol") Then
                 objBoletoConfirmadoInfo.NumArq_Bol = Me.NumArq_Bol
             End If
-            If Me.IsColumnNull("LocalPgto_Bol") Then
-                Me.SetColumnNull("LocalPgto_Bol")
-            Else
+            If Not Me.IsColumnNull("LocalPgto_Bol") Then
                 objBoletoConfirmadoInfo.LocalPgto_Bol = Me.LocalPgto_Bol
             End If
-            If Me.IsColumnNull("Instrucao_Bol") Then
-                Me.SetColumnNull("Instrucao_Bol")
-            Else
+            If Not Me.IsColumnNull("Instrucao_Bol") Then
                 objBoletoConfirmadoInfo.Instrucao_Bol = Me.Instrucao_Bol
             End If
-            If Me.IsColumnNull("CampoLivre_Bol") Then
-                Me.SetColumnNull("CampoLivre_Bol")
-            Else
+            If Not Me.IsColumnNull("CampoLivre_Bol") Then
                 objBoletoConfirmadoInfo.CampoLivre_Bol = Me.CampoLivre_Bol
             End If
-            If Me.IsColumnNull("DataVenc_Bol") Then
-                Me.SetColumnNull("DataVenc_Bol")
-            Else
+            If Not Me.IsColumnNull("DataVenc_Bol") Then
                 objBoletoConfirmadoInfo.DataVenc_Bol = Me.DataVenc_Bol
             End If
-            If Me.IsColumnNull("ValDiaAtraso_Bol") Then
-                Me.SetColumnNull("ValDiaAtraso_Bol")
-            Else
+            If Not Me.IsColumnNull("ValDiaAtraso_Bol") Then
                 objBoletoConfirmadoInfo.ValDiaAtraso_Bol = Me.ValDiaAtraso_Bol
             End If
-            If Me.IsColumnNull("ValMultaAtraso_Bol") Then
-                Me.SetColumnNull("ValMultaAtraso_Bol")
-            Else
+            If Not Me.IsColumnNull("ValMultaAtraso_Bol") Then
                 objBoletoConfirmadoInfo.ValMultaAtraso_Bol = Me.ValMultaAtraso_Bol
             End If
-            If Me.IsColumnNull("InstrucaoImp_Bol") Then
-                Me.SetColumnNull("InstrucaoImp_Bol")
-            Else
+            If Not Me.IsColumnNull("InstrucaoImp_Bol") Then
                 objBoletoConfirmadoInfo.InstrucaoImp_Bol = Me.InstrucaoImp_Bol
             End If
             objBoletoConfirmadoInfo.StatusBanco_Bol = Me.StatusBanco_Bol
-            If Me.IsColumnNull("CedenteRemessa_bol") Then
-                Me.SetColumnNull("CedenteRemessa_bol")
-            Else
+            If Not Me.IsColumnNull("CedenteRemessa_bol") Then
                 objBoletoConfirmadoInfo.CedenteRemessa_bol = Me.CedenteRemessa_bol
             End If
             objBoletoConfirmadoInfo.EnviaPorEmail_bol = Me.EnviaPorEmail_bol
-            If Me.IsColumnNull("DataEnvioPorEmail_bol") Then
-                Me.SetColumnNull("DataEnvioPorEmail_bol")
-            Else
+            If Not Me.IsColumnNull("DataEnvioPorEmail_bol") Then
                 objBoletoConfirmadoInfo.DataEnvioPorEmail_bol = Me.DataEnvioPorEmail_bol
             End If
-            If Me.IsColumnNull("TipoCobranca_bol") Then
-                Me.SetColumnNull("TipoCobranca_bol")
-            Else
+            If Not Me.IsColumnNull("TipoCobranca_bol") Then
                 objBoletoConfirmadoInfo.TipoCobranca_bol = Me.TipoCobranca_bol
             End If
-            If Me.IsColumnNull("DataReenvioPorEmail_bol") Then
-                Me.SetColumnNull("DataReenvioPorEmail_bol")
-            Else
+            If Not Me.IsColumnNull("DataReenvioPorEmail_bol") Then
                 objBoletoConfirmadoInfo.DataReenvioPorEmail_bol = Me.DataReenvioPorEmail_bol
             End If
-            If Me.IsColumnNull("EmpresaPcb_bol") Then
-                Me.SetColumnNull("EmpresaPcb_bol")
-            Else
+            If Not Me.IsColumnNull("EmpresaPcb_bol") Then
                 objBoletoConfirmadoInfo.EmpresaPcb_bol = Me.EmpresaPcb_bol
             End If
-            If Me.IsColumnNull("NumPcb_bol") Then
-                Me.SetColumnNull("NumPcb_bol")
-            Else
+            If Not Me.IsColumnNull("NumPcb_bol") Then
                 objBoletoConfirmadoInfo.NumPcb_bol = Me.NumPcb_bol
             End If
             objBoletoConfirmadoInfo.Origem_bol = Me.Origem_bol
-            If Me.IsColumnNull("Agencia_bol") Then
-                Me.SetColumnNull("Agencia_bol")
-            Else
+            If Not Me.IsColumnNull("Agencia_bol") Then
                 objBoletoConfirmadoInfo.Agencia_bol = Me.Agencia_bol
             End If
-            If Me.IsColumnNull("Convenio_bol") Then
-                Me.SetColumnNull("Convenio_bol")
-            Else
+            If Not Me.IsColumnNull("Convenio_bol") Then
                 objBoletoConfirmadoInfo.Convenio_bol = Me.Convenio_bol
             End If
-            If Me.IsColumnNull("TipoInsc_bol") Then
-                Me.SetColumnNull("TipoInsc_bol")
-            Else
+            If Not Me.IsColumnNull("TipoInsc_bol") Then
                 objBoletoConfirmadoInfo.TipoInsc_bol = Me.TipoInsc_bol
             End If
-            If Me.IsColumnNull("CGC_bol") Then
-                Me.SetColumnNull("CGC_bol")
-            Else
+            If Not Me.IsColumnNull("CGC_bol") Then
                 objBoletoConfirmadoInfo.CGC_bol = Me.CGC_bol
             End If
             objBoletoConfirmadoInfo.RegistroOnLine_Bol = Me.RegistroOnLine_Bol
             objBoletoConfirmadoInfo.OrigemBoleto_bol = Me.OrigemBoleto_bol
-            If Me.IsColumnNull("DataAlt_bol") Then
-                Me.SetColumnNull("DataAlt_bol")
-            Else
+            If Not Me.IsColumnNull("DataAlt_bol") Then
                 objBoletoConfirmadoInfo.DataAlt_bol = Me.DataAlt_bol
             End If
-            If Me.IsColumnNull("Ididc_bol") Then
-                Me.SetColumnNull("Ididc_bol")
-            Else
+            If Not Me.IsColumnNull("Ididc_bol") Then
                 objBoletoConfirmadoInfo.Ididc_bol = Me.Ididc_bol
             End If
-            If Me.IsColumnNull("BoletoBase64_bol") Then
-                Me.SetColumnNull("BoletoBase64_bol")
-            Else
+            If Not Me.IsColumnNull("BoletoBase64_bol") Then
                 objBoletoConfirmadoInfo.BoletoBase64_bol = Me.BoletoBase64_bol
             End If
-            If Me.IsColumnNull("IdUnicoIntermediario_bol") Then
-                Me.SetColumnNull("IdUnicoIntermediario_bol")
-            Else
+            If Not Me.IsColumnNull("IdUnicoIntermediario_bol") Then
                 objBoletoConfirmadoInfo.IdUnicoIntermediario_bol = Me.IdUnicoIntermediario_bol
             End If
-            If Me.IsColumnNull("CodigoDeBarras_Bol") Then
-                Me.SetColumnNull("CodigoDeBarras_Bol")
-            Else
+            If Not Me.IsColumnNull("CodigoDeBarras_Bol") Then
                 objBoletoConfirmadoInfo.CodigoDeBarras_Bol = Me.CodigoDeBarras_Bol
             End If
-            If Me.IsColumnNull("IdUnicoCancelamento_bol") Then
-                Me.SetColumnNull("IdUnicoCancelamento_bol")
-            Else
+            If Not Me.IsColumnNull("IdUnicoCancelamento_bol") Then
                 objBoletoConfirmadoInfo.IdUnicoCancelamento_bol = Me.IdUnicoCancelamento_bol
             End If
         End If

@@ -1937,14 +1937,10 @@ Public MustInherit Class _BoletoConfirmadoHistOcorr
 			info.Empresa_bcho = Empresa_bcho
 			' A null column is not copied, so the info field keeps its default, and AddNew later
 			' treats it as null again.
-			If MyBase.IsColumnNull("ContaBanco_bcho") Then
-			    MyBase.SetColumnNull("ContaBanco_bcho")
-			Else
+			If Not MyBase.IsColumnNull("ContaBanco_bcho") Then
 				info.ContaBanco_bcho = ContaBanco_bcho
 			End If
-			If MyBase.IsColumnNull("TipoCobranca_bcho") Then
-			    MyBase.SetColumnNull("TipoCobranca_bcho")
-			Else
+			If Not MyBase.IsColumnNull("TipoCobranca_bcho") Then
 				info.TipoCobranca_bcho = TipoCobranca_bcho
 			End If
 			info.NomeArquivo_bcho = NomeArquivo_bcho

@@ -1480,19 +1480,13 @@ Public MustInherit Class _BoletoConfirmadoSplit
 			objBoletoConfirmadoSplitInfo.ValorLiquido_bcs = Me.ValorLiquido_bcs
 			' For the three nullable columns, a null value leaves the matching field of the info
 			' object unassigned instead of copying a value.
-			If Me.IsColumnNull(ColumnNames.Ocorrencia_bcs) Then
-				Me.SetColumnNull(ColumnNames.Ocorrencia_bcs)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Ocorrencia_bcs) Then
 				objBoletoConfirmadoSplitInfo.Ocorrencia_bcs = Me.Ocorrencia_bcs
 			End If
-			If Me.IsColumnNull(ColumnNames.DataCredito_bcs) Then
-				Me.SetColumnNull(ColumnNames.DataCredito_bcs)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataCredito_bcs) Then
 				objBoletoConfirmadoSplitInfo.DataCredito_bcs = Me.DataCredito_bcs
 			End If
-			If Me.IsColumnNull(ColumnNames.ValorCredito_bcs) Then
-				Me.SetColumnNull(ColumnNames.ValorCredito_bcs)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValorCredito_bcs) Then
 				objBoletoConfirmadoSplitInfo.ValorCredito_bcs = Me.ValorCredito_bcs
 			End If
 		End If

@@ -205,14 +205,10 @@ Partial Public Class _BoletoHibrido
             objBoletoHibridoInfo.Banco_bhc = Me.Banco_bhc
             objBoletoHibridoInfo.SeuNum_bhc = Me.SeuNum_bhc
             ' When a nullable text column is null, the info object's field is left unassigned.
-            If MyBase.IsColumnNull("TxId_bhc") Then
-                MyBase.SetColumnNull("TxId_bhc")
-            Else
+            If Not MyBase.IsColumnNull("TxId_bhc") Then
                 objBoletoHibridoInfo.TxId_bhc = Me.TxId_bhc
             End If
-            If MyBase.IsColumnNull("PixCopiaCola_bhc") Then
-                MyBase.SetColumnNull("PixCopiaCola_bhc")
-            Else
+            If Not MyBase.IsColumnNull("PixCopiaCola_bhc") Then
                 objBoletoHibridoInfo.PixCopiaCola_bhc = Me.PixCopiaCola_bhc
             End If
             objBoletoHibridoInfo.ChavePixEmissor_bhc = Me.ChavePixEmissor_bhc

@@ -1025,9 +1025,7 @@ Public MustInherit Class _BoletoMensagemDetalhe
             objTmp.Mensagem_bmd = Me.Mensagem_bmd
             ' A null CampoValor_bmd is not copied, so the returned object keeps its default for
             ' that field.
-            If Me.IsColumnNull(ColumnNames.CampoValor_bmd) Then
-				MyBase.SetColumnNull(ColumnNames.CampoValor_bmd)
-			Else
+            If Not Me.IsColumnNull(ColumnNames.CampoValor_bmd) Then
                 objTmp.CampoValor_bmd = Me.CampoValor_bmd
             End If
             

@@ -1637,30 +1637,20 @@ Public MustInherit Class _CAGED
             info.TipoEnvio_caged = Me.TipoEnvio_caged
             ' A null column is left at its default in info rather than copied, so the caller
             ' has to tell null apart from that default.
-            If Me.IsColumnNull("DataAdmissao_caged") Then
-                Me.SetColumnNull("DataAdmissao_caged")
-            Else
+            If Not Me.IsColumnNull("DataAdmissao_caged") Then
                 info.DataAdmissao_caged = Me.DataAdmissao_caged
             End If
-            If Me.IsColumnNull("DataEnvio_caged") Then
-                Me.SetColumnNull("DataEnvio_caged")
-            Else
+            If Not Me.IsColumnNull("DataEnvio_caged") Then
                 info.DataEnvio_caged = Me.DataEnvio_caged
             End If
-            If Me.IsColumnNull("UsrEnvio_caged") Then
-                Me.SetColumnNull("UsrEnvio_caged")
-            Else
+            If Not Me.IsColumnNull("UsrEnvio_caged") Then
                 info.UsrEnvio_caged = Me.UsrEnvio_caged
             End If
             info.Empresa_Caged = Me.Empresa_Caged
-            If Me.IsColumnNull("Obra_caged") Then
-                Me.SetColumnNull("Obra_caged")
-            Else
+            If Not Me.IsColumnNull("Obra_caged") Then
                 info.Obra_caged = Me.Obra_caged
             End If
-            If Me.IsColumnNull("SequenciaEtx_caged") Then
-                Me.SetColumnNull("SequenciaEtx_caged")
-            Else
+            If Not Me.IsColumnNull("SequenciaEtx_caged") Then
                 info.SequenciaEtx_caged = Me.SequenciaEtx_caged
             End If
             info.Sequencia_caged = Me.Sequencia_caged

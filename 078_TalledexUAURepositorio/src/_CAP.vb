@@ -1263,9 +1263,7 @@ Public MustInherit Class _CAP
         objCAPInfo.TipoCap_Cger = Me.TipoCap_Cger
         objCAPInfo.AtInat_cger = Me.AtInat_cger
         ' When Anexos_Cger is NULL, the field is left unset on the returned object.
-        If MyBase.IsColumnNull("Anexos_Cger")  Then
-            MyBase.SetColumnNull("Anexos_Cger")
-        Else
+        If Not MyBase.IsColumnNull("Anexos_Cger") Then
             objCAPInfo.Anexos_Cger = Me.Anexos_Cger
         End If  
     End If

@@ -6,8 +6,8 @@ Partial Public MustInherit Class _CAT
 	Partial Public Class CATColumnNames
 
 		''' <summary>
-		''' Each getter returns the column name exactly as GetInfoData passes it to IsColumnNull and
-		''' SetColumnNull, including the mixed "_cat" and "_Cat" suffixes. Renaming a column means
+		''' Each getter returns the column name exactly as GetInfoData passes it to IsColumnNull,
+		''' including the mixed "_cat" and "_Cat" suffixes. Renaming a column means
 		''' changing the string here, the "@" name in Parameters and the literal in GetInfoData
 		''' together. These are instance properties rather than Shared because the class is exposed
 		''' through ComClass, and COM clients reach only instance members. A caller needs an
@@ -601,76 +601,48 @@ Partial Public MustInherit Class _CAT
 			GetInfoData.TipoLocalAcid_cat = TipoLocalAcid_cat
 			' For a null column the property is not read and the info field is not assigned, so it
 			' keeps the value New CATInfo gave it. A caller then cannot tell a null column from
-			' that default. SetColumnNull is called on this entity for the same column. The
-			' literal names here must match the strings in CATColumnNames character for character.
-			If IsColumnNull("DescLocalAcid_cat") Then
-				SetColumnNull("DescLocalAcid_cat")
-			Else
+			' that default. The literal names here must match the strings in CATColumnNames
+			' character for character.
+			If Not IsColumnNull("DescLocalAcid_cat") Then
 				GetInfoData.DescLocalAcid_cat = DescLocalAcid_cat
 			End If
-			If IsColumnNull("NumBrrLocalAcid_cat") Then
-				SetColumnNull("NumBrrLocalAcid_cat")
-			Else
+			If Not IsColumnNull("NumBrrLocalAcid_cat") Then
 				GetInfoData.NumBrrLocalAcid_cat = NumBrrLocalAcid_cat
 			End If
-			If IsColumnNull("NumLogrLocalAcid_cat") Then
-				SetColumnNull("NumLogrLocalAcid_cat")
-			Else
+			If Not IsColumnNull("NumLogrLocalAcid_cat") Then
 				GetInfoData.NumLogrLocalAcid_cat = NumLogrLocalAcid_cat
 			End If
-			If IsColumnNull("DataAtendAtestado_cat") Then
-				SetColumnNull("DataAtendAtestado_cat")
-			Else
+			If Not IsColumnNull("DataAtendAtestado_cat") Then
 				GetInfoData.DataAtendAtestado_cat = DataAtendAtestado_cat
 			End If
-			If IsColumnNull("HoraAtendAtestado_cat") Then
-				SetColumnNull("HoraAtendAtestado_cat")
-			Else
+			If Not IsColumnNull("HoraAtendAtestado_cat") Then
 				GetInfoData.HoraAtendAtestado_cat = HoraAtendAtestado_cat
 			End If
-			If IsColumnNull("IndInternacao_cat") Then
-				SetColumnNull("IndInternacao_cat")
-			Else
+			If Not IsColumnNull("IndInternacao_cat") Then
 				GetInfoData.IndInternacao_cat = IndInternacao_cat
 			End If
-			If IsColumnNull("DurTratamento_cat") Then
-				SetColumnNull("DurTratamento_cat")
-			Else
+			If Not IsColumnNull("DurTratamento_cat") Then
 				GetInfoData.DurTratamento_cat = DurTratamento_cat
 			End If
-			If IsColumnNull("IndAfastamento_cat") Then
-				SetColumnNull("IndAfastamento_cat")
-			Else
+			If Not IsColumnNull("IndAfastamento_cat") Then
 				GetInfoData.IndAfastamento_cat = IndAfastamento_cat
 			End If
-			If IsColumnNull("DiagProvavel_cat") Then
-				SetColumnNull("DiagProvavel_cat")
-			Else
+			If Not IsColumnNull("DiagProvavel_cat") Then
 				GetInfoData.DiagProvavel_cat = DiagProvavel_cat
 			End If
-			If IsColumnNull("CodCID_cat") Then
-				SetColumnNull("CodCID_cat")
-			Else
+			If Not IsColumnNull("CodCID_cat") Then
 				GetInfoData.CodCID_cat = CodCID_cat
 			End If
-			If IsColumnNull("CRMMedico_cat") Then
-				SetColumnNull("CRMMedico_cat")
-			Else
+			If Not IsColumnNull("CRMMedico_cat") Then
 				GetInfoData.CRMMedico_cat = CRMMedico_cat
 			End If
-			If IsColumnNull("UFMedico_cat") Then
-				SetColumnNull("UFMedico_cat")
-			Else
+			If Not IsColumnNull("UFMedico_cat") Then
 				GetInfoData.UFMedico_cat = UFMedico_cat
 			End If
-			If IsColumnNull("Observacao_cat") Then
-				SetColumnNull("Observacao_cat")
-			Else
+			If Not IsColumnNull("Observacao_cat") Then
 				GetInfoData.Observacao_cat = Observacao_cat
 			End If
-			If IsColumnNull("NumCatOrigem_cat") Then
-				SetColumnNull("NumCatOrigem_cat")
-			Else
+			If Not IsColumnNull("NumCatOrigem_cat") Then
 				GetInfoData.NumCatOrigem_cat = NumCatOrigem_cat
 			End If
 			' DataAlt_cat, UsrAlt_cat and DataAcidente_Cat sit between guarded columns but are
@@ -678,49 +650,33 @@ Partial Public MustInherit Class _CAT
 			GetInfoData.DataAlt_cat = DataAlt_cat
 			GetInfoData.UsrAlt_cat = UsrAlt_cat
 			GetInfoData.DataAcidente_Cat = DataAcidente_Cat
-			If IsColumnNull("NumEnd_cat") Then
-				SetColumnNull("NumEnd_cat")
-			Else
+			If Not IsColumnNull("NumEnd_cat") Then
 				GetInfoData.NumEnd_cat = NumEnd_cat
 			End If
-			If IsColumnNull("Anexos_cat") Then
-				SetColumnNull("Anexos_cat")
-			Else
+			If Not IsColumnNull("Anexos_cat") Then
 				GetInfoData.Anexos_cat = Anexos_cat
 			End If
-			If IsColumnNull("CodLesao_cat") Then
-				SetColumnNull("CodLesao_cat")
-			Else
+			If Not IsColumnNull("CodLesao_cat") Then
 				GetInfoData.CodLesao_cat = CodLesao_cat
 			End If
-			If IsColumnNull("TipoLesao_cat") Then
-				SetColumnNull("TipoLesao_cat")
-			Else
+			If Not IsColumnNull("TipoLesao_cat") Then
 				GetInfoData.TipoLesao_cat = TipoLesao_cat
 			End If
 			' CatEmitida_cat is copied without a guard, even though Anexos_cat, another TinyInt
 			' just above, is guarded.
 			GetInfoData.CatEmitida_cat = CatEmitida_cat
-			If IsColumnNull("ObservEmitente_cat") Then
-				SetColumnNull("ObservEmitente_cat")
-			Else
+			If Not IsColumnNull("ObservEmitente_cat") Then
 				GetInfoData.ObservEmitente_cat = ObservEmitente_cat
 			End If
-			If IsColumnNull("DescCompLesao_cat") Then
-				SetColumnNull("DescCompLesao_cat")
-			Else
+			If Not IsColumnNull("DescCompLesao_cat") Then
 				GetInfoData.DescCompLesao_cat = DescCompLesao_cat
 			End If
 			' DataObito_cat is guarded while IndObito_cat above is copied directly. An info object
 			' can therefore carry IndObito_cat with DataObito_cat left at its default.
-			If IsColumnNull("DataObito_cat") Then
-				SetColumnNull("DataObito_cat")
-			Else
+			If Not IsColumnNull("DataObito_cat") Then
 				GetInfoData.DataObito_cat = DataObito_cat
 			End If
-			If IsColumnNull("EmpLocAcid_cat") Then
-				SetColumnNull("EmpLocAcid_cat")
-			Else
+			If Not IsColumnNull("EmpLocAcid_cat") Then
 				GetInfoData.EmpLocAcid_cat = EmpLocAcid_cat
 			End If
 			' Every field from CodParteAtingida_Cat to DscLograd_cat is copied unguarded, while
@@ -731,24 +687,16 @@ Partial Public MustInherit Class _CAT
 			GetInfoData.CodAgenteCausador_Cat = CodAgenteCausador_Cat
 			GetInfoData.TipoTabAgenteCausador_Cat = TipoTabAgenteCausador_Cat
 			GetInfoData.DscLograd_cat = DscLograd_cat
-			If IsColumnNull("CodPais_Cat") Then
-				SetColumnNull("CodPais_Cat")
-			Else
+			If Not IsColumnNull("CodPais_Cat") Then
 				GetInfoData.CodPais_Cat = CodPais_Cat
 			End If
-			If IsColumnNull("TipoTabPais_Cat") Then
-				SetColumnNull("TipoTabPais_Cat")
-			Else
+			If Not IsColumnNull("TipoTabPais_Cat") Then
 				GetInfoData.TipoTabPais_Cat = TipoTabPais_Cat
 			End If
-			If IsColumnNull("CodPostal_cat") Then
-				SetColumnNull("CodPostal_cat")
-			Else
+			If Not IsColumnNull("CodPostal_cat") Then
 				GetInfoData.CodPostal_cat = CodPostal_cat
 			End If
-			If IsColumnNull("ObraLocAcid_Cat") Then
-				SetColumnNull("ObraLocAcid_Cat")
-			Else
+			If Not IsColumnNull("ObraLocAcid_Cat") Then
 				GetInfoData.ObraLocAcid_Cat = ObraLocAcid_Cat
 			End If
 			' DataReferencia_cat and Num_cat are also copied with no null check.

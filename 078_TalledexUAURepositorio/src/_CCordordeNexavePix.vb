@@ -1457,9 +1457,7 @@ Public Class ColumnNames
 			objCCordordeNexavePixInfo.TipoChave_cpix = Me.TipoChave_cpix
 			objCCordordeNexavePixInfo.UsrCad_cpix = Me.UsrCad_cpix
 			' A null date is left unset on the returned object.
-			If Me.IsColumnNull("DataCad_cpix") Then
-				Me.SetColumnNull("DataCad_cpix")
-			Else
+			If Not Me.IsColumnNull("DataCad_cpix") Then
 				objCCordordeNexavePixInfo.DataCad_cpix = Me.DataCad_cpix
 			End If
 		End If

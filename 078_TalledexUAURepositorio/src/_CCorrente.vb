@@ -3304,60 +3304,38 @@ End Sub
            myInfoObj.ConciliaAut_banco = Me.ConciliaAut_banco
            myInfoObj.AtInat_banco = Me.AtInat_banco
            ' The null check keeps the typed getter from being read on a null column.
-           If Me.IsColumnNull(ColumnNames.Anexos_banco) Then
-               MyBase.SetColumnNull(ColumnNames.Anexos_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.Anexos_banco) Then
            	myInfoObj.Anexos_banco = Me.Anexos_banco
            End If
-           If Me.IsColumnNull(ColumnNames.Razaoccorrente_banco) Then
-               MyBase.SetColumnNull(ColumnNames.Razaoccorrente_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.Razaoccorrente_banco) Then
            	myInfoObj.Razaoccorrente_banco = Me.Razaoccorrente_banco
            End If
-           If Me.IsColumnNull(ColumnNames.DiasExpiracaoBoleto_banco) Then
-               MyBase.SetColumnNull(ColumnNames.DiasExpiracaoBoleto_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.DiasExpiracaoBoleto_banco) Then
            	myInfoObj.DiasExpiracaoBoleto_banco = Me.DiasExpiracaoBoleto_banco
            End If
            myInfoObj.UtilizaRiscoSacado_banco = Me.UtilizaRiscoSacado_banco
-           If Me.IsColumnNull(ColumnNames.DiasAntecedenciaRiscoSacado_banco) Then
-               MyBase.SetColumnNull(ColumnNames.DiasAntecedenciaRiscoSacado_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.DiasAntecedenciaRiscoSacado_banco) Then
            	myInfoObj.DiasAntecedenciaRiscoSacado_banco = Me.DiasAntecedenciaRiscoSacado_banco
            End If
-           If Me.IsColumnNull(ColumnNames.UsrCad_banco) Then
-               MyBase.SetColumnNull(ColumnNames.UsrCad_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.UsrCad_banco) Then
            	myInfoObj.UsrCad_banco = Me.UsrCad_banco
            End If
-           If Me.IsColumnNull(ColumnNames.DataCad_banco) Then
-               MyBase.SetColumnNull(ColumnNames.DataCad_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.DataCad_banco) Then
            	myInfoObj.DataCad_banco = Me.DataCad_banco
            End If
-           If Me.IsColumnNull(ColumnNames.DataAbertura_banco) Then
-               MyBase.SetColumnNull(ColumnNames.DataAbertura_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.DataAbertura_banco) Then
            	myInfoObj.DataAbertura_banco = Me.DataAbertura_banco
            End If
-           If Me.IsColumnNull(ColumnNames.DataFechamento_banco) Then
-               MyBase.SetColumnNull(ColumnNames.DataFechamento_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.DataFechamento_banco) Then
            	myInfoObj.DataFechamento_banco = Me.DataFechamento_banco
            End If
-           If Me.IsColumnNull(ColumnNames.Obs_banco) Then
-               MyBase.SetColumnNull(ColumnNames.Obs_banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.Obs_banco) Then
            	myInfoObj.Obs_banco = Me.Obs_banco
            End If
-           If Me.IsColumnNull(ColumnNames.DDA_Banco) Then
-               MyBase.SetColumnNull(ColumnNames.DDA_Banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.DDA_Banco) Then
            	myInfoObj.DDA_Banco = Me.DDA_Banco
            End If
-           If Me.IsColumnNull(ColumnNames.AplicacaoAutomatica_Banco) Then
-               MyBase.SetColumnNull(ColumnNames.AplicacaoAutomatica_Banco)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.AplicacaoAutomatica_Banco) Then
            	myInfoObj.AplicacaoAutomatica_Banco = Me.AplicacaoAutomatica_Banco
            End If
        End If

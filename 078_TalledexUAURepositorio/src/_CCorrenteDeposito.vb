@@ -1162,9 +1162,7 @@ Public MustInherit Class _CCorrenteDeposito
                 .ContaDep_ccd = Me.ContaDep_ccd
 
                 ' When the column is null, the Info's ChavePixDep_ccd is left unassigned.
-                If MyBase.IsColumnNull(ColumnNames.ChavePixDep_ccd) Then
-                    MyBase.SetColumnNull(ColumnNames.ChavePixDep_ccd)
-                Else
+                If Not MyBase.IsColumnNull(ColumnNames.ChavePixDep_ccd) Then
                     .ChavePixDep_ccd = Me.ChavePixDep_ccd
                 End If
 

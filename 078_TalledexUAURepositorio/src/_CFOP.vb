@@ -566,23 +566,17 @@ Public MustInherit Class _CFOP
 
             ' A NULL column is left unset in the returned object, so IsColumnNull on the
             ' result shows the same NULL.
-            If MyBase.IsColumnNull("Natureza_cfop") Then
-                MyBase.SetColumnNull("Natureza_cfop")
-            Else
+            If Not MyBase.IsColumnNull("Natureza_cfop") Then
                 objCFOPInfo.Natureza_cfop = Me.Natureza_cfop
             End If
 
 
-            If MyBase.IsColumnNull("Tipo_cfop") Then
-                MyBase.SetColumnNull("Tipo_cfop")
-            Else
+            If Not MyBase.IsColumnNull("Tipo_cfop") Then
                 objCFOPInfo.Tipo_cfop = Me.Tipo_cfop
             End If
 
 
-            If MyBase.IsColumnNull("Dest_cfop") Then
-                MyBase.SetColumnNull("Dest_cfop")
-            Else
+            If Not MyBase.IsColumnNull("Dest_cfop") Then
                 objCFOPInfo.Dest_cfop = Me.Dest_cfop
             End If
 

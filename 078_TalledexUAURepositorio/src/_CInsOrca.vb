@@ -3092,88 +3092,60 @@ Public MustInherit Class _CInsOrca
 			objCInsOrcaInfo.Comp_cio = Me.Comp_cio
 			objCInsOrcaInfo.Ins_cio = Me.Ins_cio
 	
-			If Me.IsColumnNull(ColumnNames.Coef_cio) Then
-				Me.SetColumnNull(ColumnNames.Coef_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Coef_cio) Then
 				objCInsOrcaInfo.Coef_cio = Me.Coef_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.TIns_cio) Then
-				Me.SetColumnNull(ColumnNames.TIns_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.TIns_cio) Then
 				objCInsOrcaInfo.TIns_cio = Me.TIns_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.Preco_cio) Then
-				Me.SetColumnNull(ColumnNames.Preco_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Preco_cio) Then
 				objCInsOrcaInfo.Preco_cio = Me.Preco_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.Moeda_cio) Then
-				Me.SetColumnNull(ColumnNames.Moeda_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Moeda_cio) Then
 				objCInsOrcaInfo.Moeda_cio = Me.Moeda_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.DtCot_cio) Then
-				Me.SetColumnNull(ColumnNames.DtCot_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DtCot_cio) Then
 				objCInsOrcaInfo.DtCot_cio = Me.DtCot_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.Tipo_cio) Then
-				Me.SetColumnNull(ColumnNames.Tipo_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Tipo_cio) Then
 				objCInsOrcaInfo.Tipo_cio = Me.Tipo_cio
 			End If
 			objCInsOrcaInfo.Encargo_cio = Me.Encargo_cio
 	
-			If Me.IsColumnNull(ColumnNames.CategGrupo_cio) Then
-				Me.SetColumnNull(ColumnNames.CategGrupo_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CategGrupo_cio) Then
 				objCInsOrcaInfo.CategGrupo_cio = Me.CategGrupo_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.CoefProd_cio) Then
-				Me.SetColumnNull(ColumnNames.CoefProd_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CoefProd_cio) Then
 				objCInsOrcaInfo.CoefProd_cio = Me.CoefProd_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.CoefImProd_cio) Then
-				Me.SetColumnNull(ColumnNames.CoefImProd_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CoefImProd_cio) Then
 				objCInsOrcaInfo.CoefImProd_cio = Me.CoefImProd_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.DMT_cio) Then
-				Me.SetColumnNull(ColumnNames.DMT_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DMT_cio) Then
 				objCInsOrcaInfo.DMT_cio = Me.DMT_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.PrecoImProd_cio) Then
-				Me.SetColumnNull(ColumnNames.PrecoImProd_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PrecoImProd_cio) Then
 				objCInsOrcaInfo.PrecoImProd_cio = Me.PrecoImProd_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.CivilPes_cio) Then
-				Me.SetColumnNull(ColumnNames.CivilPes_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CivilPes_cio) Then
 				objCInsOrcaInfo.CivilPes_cio = Me.CivilPes_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.Anexos_cio) Then
-				Me.SetColumnNull(ColumnNames.Anexos_cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_cio) Then
 				objCInsOrcaInfo.Anexos_cio = Me.Anexos_cio
 			End If
 	
-			If Me.IsColumnNull(ColumnNames.ProdEq_Cio) Then
-				Me.SetColumnNull(ColumnNames.ProdEq_Cio)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ProdEq_Cio) Then
 				objCInsOrcaInfo.ProdEq_Cio = Me.ProdEq_Cio
 			End If
 			objCInsOrcaInfo.Num_cio = Me.Num_cio

@@ -272,76 +272,48 @@ Partial Public Class _CInsOrcaGe
         objCInsOrcaGeInfo.Ins_cio = Ins_cio
         ' For a null column, the info object's field is not assigned and keeps its default. The
         ' columns below follow the same rule.
-        If Me.IsColumnNull("Coef_cio") Then
-            Me.SetColumnNull("Coef_cio")
-        Else
+        If Not Me.IsColumnNull("Coef_cio") Then
             objCInsOrcaGeInfo.Coef_cio = Coef_cio
         End If
-        If Me.IsColumnNull("TIns_cio") Then
-            Me.SetColumnNull("TIns_cio")
-        Else
+        If Not Me.IsColumnNull("TIns_cio") Then
             objCInsOrcaGeInfo.TIns_cio = TIns_cio
         End If
-        If Me.IsColumnNull("Preco_cio") Then
-            Me.SetColumnNull("Preco_cio")
-        Else
+        If Not Me.IsColumnNull("Preco_cio") Then
             objCInsOrcaGeInfo.Preco_cio = Preco_cio
         End If
-        If Me.IsColumnNull("Moeda_cio") Then
-            Me.SetColumnNull("Moeda_cio")
-        Else
+        If Not Me.IsColumnNull("Moeda_cio") Then
             objCInsOrcaGeInfo.Moeda_cio = Moeda_cio
         End If
-        If Me.IsColumnNull("DtCot_cio") Then
-            Me.SetColumnNull("DtCot_cio")
-        Else
+        If Not Me.IsColumnNull("DtCot_cio") Then
             objCInsOrcaGeInfo.DtCot_cio = DtCot_cio
         End If
-        If Me.IsColumnNull("Tipo_cio") Then
-            Me.SetColumnNull("Tipo_cio")
-        Else
+        If Not Me.IsColumnNull("Tipo_cio") Then
             objCInsOrcaGeInfo.Tipo_cio = Tipo_cio
         End If
         ' Encargo_cio, NumGe_cio and Num_cio are copied without a null test.
         objCInsOrcaGeInfo.Encargo_cio = Encargo_cio
-        If Me.IsColumnNull("CategGrupo_cio") Then
-            Me.SetColumnNull("CategGrupo_cio")
-        Else
+        If Not Me.IsColumnNull("CategGrupo_cio") Then
             objCInsOrcaGeInfo.CategGrupo_cio = CategGrupo_cio
         End If
-        If Me.IsColumnNull("CoefProd_cio") Then
-            Me.SetColumnNull("CoefProd_cio")
-        Else
+        If Not Me.IsColumnNull("CoefProd_cio") Then
             objCInsOrcaGeInfo.CoefProd_cio = CoefProd_cio
         End If
-        If Me.IsColumnNull("CoefImprod_cio") Then
-            Me.SetColumnNull("CoefImprod_cio")
-        Else
+        If Not Me.IsColumnNull("CoefImprod_cio") Then
             objCInsOrcaGeInfo.CoefImprod_cio = CoefImprod_cio
         End If
-        If Me.IsColumnNull("DMT_cio") Then
-            Me.SetColumnNull("DMT_cio")
-        Else
+        If Not Me.IsColumnNull("DMT_cio") Then
             objCInsOrcaGeInfo.DMT_cio = DMT_cio
         End If
-        If Me.IsColumnNull("PrecoImprod_cio") Then
-            Me.SetColumnNull("PrecoImprod_cio")
-        Else
+        If Not Me.IsColumnNull("PrecoImprod_cio") Then
             objCInsOrcaGeInfo.PrecoImprod_cio = PrecoImprod_cio
         End If
-        If Me.IsColumnNull("CivilPes_cio") Then
-            Me.SetColumnNull("CivilPes_cio")
-        Else
+        If Not Me.IsColumnNull("CivilPes_cio") Then
             objCInsOrcaGeInfo.CivilPes_cio = CivilPes_cio
         End If
-        If Me.IsColumnNull("Anexos_cio") Then
-            Me.SetColumnNull("Anexos_cio")
-        Else
+        If Not Me.IsColumnNull("Anexos_cio") Then
             objCInsOrcaGeInfo.Anexos_cio = Anexos_cio
         End If
-        If Me.IsColumnNull("ProdEq_cio") Then
-            Me.SetColumnNull("ProdEq_cio")
-        Else
+        If Not Me.IsColumnNull("ProdEq_cio") Then
             objCInsOrcaGeInfo.ProdEq_cio = ProdEq_cio
         End If
         objCInsOrcaGeInfo.NumGe_cio = NumGe_cio

@@ -2300,109 +2300,79 @@ Public MustInherit Class _CadastroEmpreendimento
             ' The key columns are copied without a null check. Null columns further down are
             ' left unassigned in the returned info.
             objCadastroEmpreendimentoInfo.Num_Empree = Me.Num_Empree
-            If Me.IsColumnNull(ColumnNames.NomePre_Empree) Then
-                Me.SetColumnNull(ColumnNames.NomePre_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NomePre_Empree) Then
                 objCadastroEmpreendimentoInfo.NomePre_Empree = Me.NomePre_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.Descricao_Empree) Then
-                Me.SetColumnNull(ColumnNames.Descricao_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Descricao_Empree) Then
                 objCadastroEmpreendimentoInfo.Descricao_Empree = Me.Descricao_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.Obs_Empree) Then
-                Me.SetColumnNull(ColumnNames.Obs_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obs_Empree) Then
                 objCadastroEmpreendimentoInfo.Obs_Empree = Me.Obs_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.Status_Empree) Then
-                Me.SetColumnNull(ColumnNames.Status_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Status_Empree) Then
                 objCadastroEmpreendimentoInfo.Status_Empree = Me.Status_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.DtEmpreendimento_Empree) Then
-                Me.SetColumnNull(ColumnNames.DtEmpreendimento_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtEmpreendimento_Empree) Then
                 objCadastroEmpreendimentoInfo.DtEmpreendimento_Empree = Me.DtEmpreendimento_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.Resp_Empree) Then
-                Me.SetColumnNull(ColumnNames.Resp_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Resp_Empree) Then
                 objCadastroEmpreendimentoInfo.Resp_Empree = Me.Resp_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.DtAnalise_Empree) Then
-                Me.SetColumnNull(ColumnNames.DtAnalise_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtAnalise_Empree) Then
                 objCadastroEmpreendimentoInfo.DtAnalise_Empree = Me.DtAnalise_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.Tipo_Empree) Then
-                Me.SetColumnNull(ColumnNames.Tipo_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_Empree) Then
                 objCadastroEmpreendimentoInfo.Tipo_Empree = Me.Tipo_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.UsrCad_Empree) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_Empree) Then
                 objCadastroEmpreendimentoInfo.UsrCad_Empree = Me.UsrCad_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.DtCad_Empree) Then
-                Me.SetColumnNull(ColumnNames.DtCad_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtCad_Empree) Then
                 objCadastroEmpreendimentoInfo.DtCad_Empree = Me.DtCad_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.UsrAlt_Empree) Then
-                Me.SetColumnNull(ColumnNames.UsrAlt_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrAlt_Empree) Then
                 objCadastroEmpreendimentoInfo.UsrAlt_Empree = Me.UsrAlt_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.DtAlt_Empree) Then
-                Me.SetColumnNull(ColumnNames.DtAlt_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtAlt_Empree) Then
                 objCadastroEmpreendimentoInfo.DtAlt_Empree = Me.DtAlt_Empree
             End If
 
             ' Second key column, copied unconditionally like Num_Empree.
             objCadastroEmpreendimentoInfo.Emp_Empree = Me.Emp_Empree
 
-            If Me.IsColumnNull(ColumnNames.Anexos_Empree) Then
-                Me.SetColumnNull(ColumnNames.Anexos_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_Empree) Then
                 objCadastroEmpreendimentoInfo.Anexos_Empree = Me.Anexos_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.UsrAprov_Empree) Then
-                Me.SetColumnNull(ColumnNames.UsrAprov_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrAprov_Empree) Then
                 objCadastroEmpreendimentoInfo.UsrAprov_Empree = Me.UsrAprov_Empree
             End If
 
 
-            If Me.IsColumnNull(ColumnNames.CodTerr_Empree) Then
-                Me.SetColumnNull(ColumnNames.CodTerr_Empree)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodTerr_Empree) Then
                 objCadastroEmpreendimentoInfo.CodTerr_Empree = Me.CodTerr_Empree
             End If
 

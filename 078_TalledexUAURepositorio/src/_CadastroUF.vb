@@ -948,21 +948,15 @@ Public MustInherit Class _CadastroUF
         If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objCadastroUFInfo.Desc_uf = Me.Desc_uf
             ' For a NULL column the info's field is left unassigned.
-            If MyBase.IsColumnNull("CodIBGE_uf") Then
-                MyBase.SetColumnNull("CodIBGE_uf")
-            Else
+            If Not MyBase.IsColumnNull("CodIBGE_uf") Then
                 objCadastroUFInfo.CodIBGE_uf = Me.CodIBGE_uf
             End If
             objCadastroUFInfo.Nome_uf = Me.Nome_uf
             objCadastroUFInfo.CodNacao_uf = Me.CodNacao_uf
-            If MyBase.IsColumnNull("UsrCad_uf") Then
-                MyBase.SetColumnNull("UsrCad_uf")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_uf") Then
                 objCadastroUFInfo.UsrCad_uf = Me.UsrCad_uf
             End If
-            If MyBase.IsColumnNull("DataCad_uf") Then
-                MyBase.SetColumnNull("DataCad_uf")
-            Else
+            If Not MyBase.IsColumnNull("DataCad_uf") Then
                 objCadastroUFInfo.DataCad_uf = Me.DataCad_uf
             End If
             objCadastroUFInfo.AtInat_uf = Me.AtInat_uf

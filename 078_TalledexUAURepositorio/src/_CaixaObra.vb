@@ -2428,119 +2428,73 @@ Public MustInherit Class _CaixaObra
 				objCaixaObraInfo.CodPes_Cx = Me.CodPes_Cx
 				objCaixaObraInfo.Empresa_Cx = Me.Empresa_Cx
 				objCaixaObraInfo.CodObr_Cx = Me.CodObr_Cx
-				If MyBase.IsColumnNull("NumProc_Cx") Then
-					MyBase.SetColumnNull("NumProc_Cx")
-				Else
+				If Not MyBase.IsColumnNull("NumProc_Cx") Then
 					objCaixaObraInfo.NumProc_Cx = Me.NumProc_Cx
 				End If
-				If MyBase.IsColumnNull("CodIns_Cx") Then
-					MyBase.SetColumnNull("CodIns_Cx")
-				Else
+				If Not MyBase.IsColumnNull("CodIns_Cx") Then
 					objCaixaObraInfo.CodIns_Cx = Me.CodIns_Cx
 				End If
-				If MyBase.IsColumnNull("Qtde_Cx") Then
-					MyBase.SetColumnNull("Qtde_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Qtde_Cx") Then
 					objCaixaObraInfo.Qtde_Cx = Me.Qtde_Cx
 				End If
-				If MyBase.IsColumnNull("Preco_Cx") Then
-					MyBase.SetColumnNull("Preco_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Preco_Cx") Then
 					objCaixaObraInfo.Preco_Cx = Me.Preco_Cx
 				End If
-				If MyBase.IsColumnNull("DataPgto_Cx") Then
-					MyBase.SetColumnNull("DataPgto_Cx")
-				Else
+				If Not MyBase.IsColumnNull("DataPgto_Cx") Then
 					objCaixaObraInfo.DataPgto_Cx = Me.DataPgto_Cx
 				End If
-				If MyBase.IsColumnNull("Tipo_Cx") Then
-					MyBase.SetColumnNull("Tipo_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Tipo_Cx") Then
 					objCaixaObraInfo.Tipo_Cx = Me.Tipo_Cx
 				End If
-				If MyBase.IsColumnNull("CatMovFin_Cx") Then
-					MyBase.SetColumnNull("CatMovFin_Cx")
-				Else
+				If Not MyBase.IsColumnNull("CatMovFin_Cx") Then
 					objCaixaObraInfo.CatMovFin_Cx = Me.CatMovFin_Cx
 				End If
-				If MyBase.IsColumnNull("CatIns_Cx") Then
-					MyBase.SetColumnNull("CatIns_Cx")
-				Else
+				If Not MyBase.IsColumnNull("CatIns_Cx") Then
 					objCaixaObraInfo.CatIns_Cx = Me.CatIns_Cx
 				End If
-				If MyBase.IsColumnNull("Banco_Cx") Then
-					MyBase.SetColumnNull("Banco_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Banco_Cx") Then
 					objCaixaObraInfo.Banco_Cx = Me.Banco_Cx
 				End If
-				If MyBase.IsColumnNull("Conta_Cx") Then
-					MyBase.SetColumnNull("Conta_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Conta_Cx") Then
 					objCaixaObraInfo.Conta_Cx = Me.Conta_Cx
 				End If
-				If MyBase.IsColumnNull("EntSai_Cx") Then
-					MyBase.SetColumnNull("EntSai_Cx")
-				Else
+				If Not MyBase.IsColumnNull("EntSai_Cx") Then
 					objCaixaObraInfo.EntSai_Cx = Me.EntSai_Cx
 				End If
-				If MyBase.IsColumnNull("NumEntSai_Cx") Then
-					MyBase.SetColumnNull("NumEntSai_Cx")
-				Else
+				If Not MyBase.IsColumnNull("NumEntSai_Cx") Then
 					objCaixaObraInfo.NumEntSai_Cx = Me.NumEntSai_Cx
 				End If
-				If MyBase.IsColumnNull("Obs_Cx") Then
-					MyBase.SetColumnNull("Obs_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Obs_Cx") Then
 					objCaixaObraInfo.Obs_Cx = Me.Obs_Cx
 				End If
-				If MyBase.IsColumnNull("UsrCad_Cx") Then
-					MyBase.SetColumnNull("UsrCad_Cx")
-				Else
+				If Not MyBase.IsColumnNull("UsrCad_Cx") Then
 					objCaixaObraInfo.UsrCad_Cx = Me.UsrCad_Cx
 				End If
-				If MyBase.IsColumnNull("DataCad_Cx") Then
-					MyBase.SetColumnNull("DataCad_Cx")
-				Else
+				If Not MyBase.IsColumnNull("DataCad_Cx") Then
 					objCaixaObraInfo.DataCad_Cx = Me.DataCad_Cx
 				End If
-				If MyBase.IsColumnNull("UsrAlt_Cx") Then
-					MyBase.SetColumnNull("UsrAlt_Cx")
-				Else
+				If Not MyBase.IsColumnNull("UsrAlt_Cx") Then
 					objCaixaObraInfo.UsrAlt_Cx = Me.UsrAlt_Cx
 				End If
-				If MyBase.IsColumnNull("DataAlt_Cx") Then
-					MyBase.SetColumnNull("DataAlt_Cx")
-				Else
+				If Not MyBase.IsColumnNull("DataAlt_Cx") Then
 					objCaixaObraInfo.DataAlt_Cx = Me.DataAlt_Cx
 				End If
-				If MyBase.IsColumnNull("Anexos_Cx") Then
-					MyBase.SetColumnNull("Anexos_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Anexos_Cx") Then
 					objCaixaObraInfo.Anexos_Cx = Me.Anexos_Cx
 				End If
-				If MyBase.IsColumnNull("Cap_Cx") Then
-					MyBase.SetColumnNull("Cap_Cx")
-				Else
+				If Not MyBase.IsColumnNull("Cap_Cx") Then
 					objCaixaObraInfo.Cap_Cx = Me.Cap_Cx
 				End If
-				If MyBase.IsColumnNull("ObraFisc_Cx") Then
-					MyBase.SetColumnNull("ObraFisc_Cx")
-				Else
+				If Not MyBase.IsColumnNull("ObraFisc_Cx") Then
 					objCaixaObraInfo.ObraFisc_Cx = Me.ObraFisc_Cx
 				End If
-				If MyBase.IsColumnNull("NumNfe_Cx") Then
-					MyBase.SetColumnNull("NumNfe_Cx")
-				Else
+				If Not MyBase.IsColumnNull("NumNfe_Cx") Then
 					objCaixaObraInfo.NumNfe_Cx = Me.NumNfe_Cx
 				End If
-				If MyBase.IsColumnNull("HistLanc_cx") Then
-					MyBase.SetColumnNull("HistLanc_cx")
-				Else
+				If Not MyBase.IsColumnNull("HistLanc_cx") Then
 					objCaixaObraInfo.HistLanc_cx = Me.HistLanc_cx
 				End If
-				If MyBase.IsColumnNull("SolReembolso_Cx") Then
-					MyBase.SetColumnNull("SolReembolso_Cx")
-				Else
+				If Not MyBase.IsColumnNull("SolReembolso_Cx") Then
 					objCaixaObraInfo.SolReembolso_Cx = Me.SolReembolso_Cx
 				End If
 				

@@ -1180,14 +1180,10 @@ Public MustInherit Class _CaixaProc
 				objCaixaProcInfo.NumProc_CxProc = NumProc_CxProc 
 				objCaixaProcInfo.NumCx_CxProc = NumCx_CxProc 
 			' A null optional column is left unset in the info object rather than copied as zero.
-			If MyBase.IsColumnNull(ColumnNames.NumCxAdiant_CxProc) Then
-				MyBase.SetColumnNull(ColumnNames.NumCxAdiant_CxProc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumCxAdiant_CxProc) Then
 				objCaixaProcInfo.NumCxAdiant_CxProc = NumCxAdiant_CxProc 
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Origem_CxProc) Then
-				MyBase.SetColumnNull(ColumnNames.Origem_CxProc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Origem_CxProc) Then
 				objCaixaProcInfo.Origem_CxProc = Origem_CxProc 
 			End If
 				objCaixaProcInfo.ValorProc_CxProc = ValorProc_CxProc 

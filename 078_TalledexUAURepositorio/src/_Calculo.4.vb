@@ -382,229 +382,141 @@ Partial Public MustInherit Class _Calculo
             ' A nullable column is copied only when the row holds a value. For a null column
             ' the property on the returned object is not assigned, so it keeps whatever a new
             ' CalculoInfo starts with.
-            If IsColumnNull("NumFunc_Cal") Then
-                SetColumnNull("NumFunc_Cal")
-            Else
+            If Not IsColumnNull("NumFunc_Cal") Then
                 objCalculoInfo.NumFunc_Cal = NumFunc_Cal
             End If
             objCalculoInfo.QtdeHora_Cal = QtdeHora_Cal
-            If IsColumnNull("ValProvento_Cal") Then
-                SetColumnNull("ValProvento_Cal")
-            Else
+            If Not IsColumnNull("ValProvento_Cal") Then
                 objCalculoInfo.ValProvento_Cal = ValProvento_Cal
             End If
-            If IsColumnNull("ValDesconto_Cal") Then
-                SetColumnNull("ValDesconto_Cal")
-            Else
+            If Not IsColumnNull("ValDesconto_Cal") Then
                 objCalculoInfo.ValDesconto_Cal = ValDesconto_Cal
             End If
-            If IsColumnNull("ValLiquido_Cal") Then
-                SetColumnNull("ValLiquido_Cal")
-            Else
+            If Not IsColumnNull("ValLiquido_Cal") Then
                 objCalculoInfo.ValLiquido_Cal = ValLiquido_Cal
             End If
-            If IsColumnNull("ValFgts_Cal") Then
-                SetColumnNull("ValFgts_Cal")
-            Else
+            If Not IsColumnNull("ValFgts_Cal") Then
                 objCalculoInfo.ValFgts_Cal = ValFgts_Cal
             End If
-            If IsColumnNull("ValTribFgts_Cal") Then
-                SetColumnNull("ValTribFgts_Cal")
-            Else
+            If Not IsColumnNull("ValTribFgts_Cal") Then
                 objCalculoInfo.ValTribFgts_Cal = ValTribFgts_Cal
             End If
-            If IsColumnNull("ValTribInss_Cal") Then
-                SetColumnNull("ValTribInss_Cal")
-            Else
+            If Not IsColumnNull("ValTribInss_Cal") Then
                 objCalculoInfo.ValTribInss_Cal = ValTribInss_Cal
             End If
-            If IsColumnNull("ValTribIrrf_Cal") Then
-                SetColumnNull("ValTribIrrf_Cal")
-            Else
+            If Not IsColumnNull("ValTribIrrf_Cal") Then
                 objCalculoInfo.ValTribIrrf_Cal = ValTribIrrf_Cal
             End If
-            If IsColumnNull("ValTribIrrfF_Cal") Then
-                SetColumnNull("ValTribIrrfF_Cal")
-            Else
+            If Not IsColumnNull("ValTribIrrfF_Cal") Then
                 objCalculoInfo.ValTribIrrfF_Cal = ValTribIrrfF_Cal
             End If
-            If IsColumnNull("ValTribInssF_Cal") Then
-                SetColumnNull("ValTribInssF_Cal")
-            Else
+            If Not IsColumnNull("ValTribInssF_Cal") Then
                 objCalculoInfo.ValTribInssF_Cal = ValTribInssF_Cal
             End If
-            If IsColumnNull("ValTribInssD_Cal") Then
-                SetColumnNull("ValTribInssD_Cal")
-            Else
+            If Not IsColumnNull("ValTribInssD_Cal") Then
                 objCalculoInfo.ValTribInssD_Cal = ValTribInssD_Cal
             End If
-            If IsColumnNull("ValTribIrrfD_Cal") Then
-                SetColumnNull("ValTribIrrfD_Cal")
-            Else
+            If Not IsColumnNull("ValTribIrrfD_Cal") Then
                 objCalculoInfo.ValTribIrrfD_Cal = ValTribIrrfD_Cal
             End If
-            If IsColumnNull("ValTribFgtsD_Cal") Then
-                SetColumnNull("ValTribFgtsD_Cal")
-            Else
+            If Not IsColumnNull("ValTribFgtsD_Cal") Then
                 objCalculoInfo.ValTribFgtsD_Cal = ValTribFgtsD_Cal
             End If
-            If IsColumnNull("CodSitF_Cal") Then
-                SetColumnNull("CodSitF_Cal")
-            Else
+            If Not IsColumnNull("CodSitF_Cal") Then
                 objCalculoInfo.CodSitF_Cal = CodSitF_Cal
             End If
-            If IsColumnNull("NumCotaSalFam_Cal") Then
-                SetColumnNull("NumCotaSalFam_Cal")
-            Else
+            If Not IsColumnNull("NumCotaSalFam_Cal") Then
                 objCalculoInfo.NumCotaSalFam_Cal = NumCotaSalFam_Cal
             End If
-            If IsColumnNull("NumFalta_Cal") Then
-                SetColumnNull("NumFalta_Cal")
-            Else
+            If Not IsColumnNull("NumFalta_Cal") Then
                 objCalculoInfo.NumFalta_Cal = NumFalta_Cal
             End If
-            If IsColumnNull("PorcAliqIrrf_Cal") Then
-                SetColumnNull("PorcAliqIrrf_Cal")
-            Else
+            If Not IsColumnNull("PorcAliqIrrf_Cal") Then
                 objCalculoInfo.PorcAliqIrrf_Cal = PorcAliqIrrf_Cal
             End If
-            If IsColumnNull("ValDepIrrf_Cal") Then
-                SetColumnNull("ValDepIrrf_Cal")
-            Else
+            If Not IsColumnNull("ValDepIrrf_Cal") Then
                 objCalculoInfo.ValDepIrrf_Cal = ValDepIrrf_Cal
             End If
-            If IsColumnNull("ValDespMedIrrf_Cal") Then
-                SetColumnNull("ValDespMedIrrf_Cal")
-            Else
+            If Not IsColumnNull("ValDespMedIrrf_Cal") Then
                 objCalculoInfo.ValDespMedIrrf_Cal = ValDespMedIrrf_Cal
             End If
             objCalculoInfo.QtdeHExtra_Cal = QtdeHExtra_Cal
-            If IsColumnNull("ValRemuneracao_Cal") Then
-                SetColumnNull("ValRemuneracao_Cal")
-            Else
+            If Not IsColumnNull("ValRemuneracao_Cal") Then
                 objCalculoInfo.ValRemuneracao_Cal = ValRemuneracao_Cal
             End If
-            If IsColumnNull("UsrCad_Cal") Then
-                SetColumnNull("UsrCad_Cal")
-            Else
+            If Not IsColumnNull("UsrCad_Cal") Then
                 objCalculoInfo.UsrCad_Cal = UsrCad_Cal
             End If
-            If IsColumnNull("DataCad_Cal") Then
-                SetColumnNull("DataCad_Cal")
-            Else
+            If Not IsColumnNull("DataCad_Cal") Then
                 objCalculoInfo.DataCad_Cal = DataCad_Cal
             End If
-            If IsColumnNull("Empresa_Cal") Then
-                SetColumnNull("Empresa_Cal")
-            Else
+            If Not IsColumnNull("Empresa_Cal") Then
                 objCalculoInfo.Empresa_Cal = Empresa_Cal
             End If
-            If IsColumnNull("Obra_Cal") Then
-                SetColumnNull("Obra_Cal")
-            Else
+            If Not IsColumnNull("Obra_Cal") Then
                 objCalculoInfo.Obra_Cal = Obra_Cal
             End If
-            If IsColumnNull("ValBruto_Cal") Then
-                SetColumnNull("ValBruto_Cal")
-            Else
+            If Not IsColumnNull("ValBruto_Cal") Then
                 objCalculoInfo.ValBruto_Cal = ValBruto_Cal
             End If
-            If IsColumnNull("CEIObra_Cal") Then
-                SetColumnNull("CEIObra_Cal")
-            Else
+            If Not IsColumnNull("CEIObra_Cal") Then
                 objCalculoInfo.CEIObra_Cal = CEIObra_Cal
             End If
-            If IsColumnNull("QtdeRemuneracao_Cal") Then
-                SetColumnNull("QtdeRemuneracao_Cal")
-            Else
+            If Not IsColumnNull("QtdeRemuneracao_Cal") Then
                 objCalculoInfo.QtdeRemuneracao_Cal = QtdeRemuneracao_Cal
             End If
-            If IsColumnNull("PorcAliqInss_Cal") Then
-                SetColumnNull("PorcAliqInss_Cal")
-            Else
+            If Not IsColumnNull("PorcAliqInss_Cal") Then
                 objCalculoInfo.PorcAliqInss_Cal = PorcAliqInss_Cal
             End If
-            If IsColumnNull("NumProc_Cal") Then
-                SetColumnNull("NumProc_Cal")
-            Else
+            If Not IsColumnNull("NumProc_Cal") Then
                 objCalculoInfo.NumProc_Cal = NumProc_Cal
             End If
-            If IsColumnNull("LancManual_Cal") Then
-                SetColumnNull("LancManual_Cal")
-            Else
+            If Not IsColumnNull("LancManual_Cal") Then
                 objCalculoInfo.LancManual_Cal = LancManual_Cal
             End If
-            If IsColumnNull("EmpresaProc_Cal") Then
-                SetColumnNull("EmpresaProc_Cal")
-            Else
+            If Not IsColumnNull("EmpresaProc_Cal") Then
                 objCalculoInfo.EmpresaProc_Cal = EmpresaProc_Cal
             End If
-            If IsColumnNull("ObraProc_Cal") Then
-                SetColumnNull("ObraProc_Cal")
-            Else
+            If Not IsColumnNull("ObraProc_Cal") Then
                 objCalculoInfo.ObraProc_Cal = ObraProc_Cal
             End If
-            If IsColumnNull("DataPgto_Cal") Then
-                SetColumnNull("DataPgto_Cal")
-            Else
+            If Not IsColumnNull("DataPgto_Cal") Then
                 objCalculoInfo.DataPgto_Cal = DataPgto_Cal
             End If
-            If IsColumnNull("ValProvRemuneracao_Cal") Then
-                SetColumnNull("ValProvRemuneracao_Cal")
-            Else
+            If Not IsColumnNull("ValProvRemuneracao_Cal") Then
                 objCalculoInfo.ValProvRemuneracao_Cal = ValProvRemuneracao_Cal
             End If
-            If IsColumnNull("ValDescRemuneracao_Cal") Then
-                SetColumnNull("ValDescRemuneracao_Cal")
-            Else
+            If Not IsColumnNull("ValDescRemuneracao_Cal") Then
                 objCalculoInfo.ValDescRemuneracao_Cal = ValDescRemuneracao_Cal
             End If
-            If IsColumnNull("ValFgtsD_Cal") Then
-                SetColumnNull("ValFgtsD_Cal")
-            Else
+            If Not IsColumnNull("ValFgtsD_Cal") Then
                 objCalculoInfo.ValFgtsD_Cal = ValFgtsD_Cal
             End If
-            If IsColumnNull("CAP_Cal") Then
-                SetColumnNull("CAP_Cal")
-            Else
+            If Not IsColumnNull("CAP_Cal") Then
                 objCalculoInfo.CAP_Cal = CAP_Cal
             End If
             objCalculoInfo.DataPrevistaPgto_Cal = DataPrevistaPgto_Cal
             objCalculoInfo.ValSalBase_Cal = ValSalBase_Cal
-            If IsColumnNull("CodCargo_Cal") Then
-                SetColumnNull("CodCargo_Cal")
-            Else
+            If Not IsColumnNull("CodCargo_Cal") Then
                 objCalculoInfo.CodCargo_Cal = CodCargo_Cal
             End If
-            If IsColumnNull("CodDep_Cal") Then
-                SetColumnNull("CodDep_Cal")
-            Else
+            If Not IsColumnNull("CodDep_Cal") Then
                 objCalculoInfo.CodDep_Cal = CodDep_Cal
             End If
             objCalculoInfo.Reintegrado_Cal = Reintegrado_Cal
-            If IsColumnNull("BaseBrutaIRRF_Cal") Then
-                SetColumnNull("BaseBrutaIRRF_Cal")
-            Else
+            If Not IsColumnNull("BaseBrutaIRRF_Cal") Then
                 objCalculoInfo.BaseBrutaIRRF_Cal = BaseBrutaIRRF_Cal
             End If
-            If IsColumnNull("VlrDedIRRFPensao_Cal") Then
-                SetColumnNull("VlrDedIRRFPensao_Cal")
-            Else
+            If Not IsColumnNull("VlrDedIRRFPensao_Cal") Then
                 objCalculoInfo.VlrDedIRRFPensao_Cal = VlrDedIRRFPensao_Cal
             End If
-            If IsColumnNull("IndicaCalculoIRRF_Cal") Then
-                SetColumnNull("IndicaCalculoIRRF_Cal")
-            Else
+            If Not IsColumnNull("IndicaCalculoIRRF_Cal") Then
                 objCalculoInfo.IndicaCalculoIRRF_Cal = IndicaCalculoIRRF_Cal
             End If
-            If IsColumnNull("BaseBrutaIRRFDifFerias_Cal") Then
-                SetColumnNull("BaseBrutaIRRFDifFerias_Cal")
-            Else
+            If Not IsColumnNull("BaseBrutaIRRFDifFerias_Cal") Then
                 objCalculoInfo.BaseBrutaIRRFDifFerias_Cal = BaseBrutaIRRFDifFerias_Cal
             End If
-            If IsColumnNull("VlrDedIRRFPensaoDifFerias_Cal") Then
-                SetColumnNull("VlrDedIRRFPensaoDifFerias_Cal")
-            Else
+            If Not IsColumnNull("VlrDedIRRFPensaoDifFerias_Cal") Then
                 objCalculoInfo.VlrDedIRRFPensaoDifFerias_Cal = VlrDedIRRFPensaoDifFerias_Cal
             End If
         End If

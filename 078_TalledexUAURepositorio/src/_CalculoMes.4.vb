@@ -463,11 +463,9 @@ Partial Public MustInherit Class _CalculoMes
             objInfo.NumCapRH_CalM = NumCapRH_CalM
             objInfo.DataFolha_CalM = DataFolha_CalM
 
-            ' A null column leaves the matching objInfo property unassigned, because only the
-            ' Else branch writes to objInfo. Every nullable column below follows this pattern.
-            If (MyBase.IsColumnNull("NumFunc_CalM")) Then
-                MyBase.SetColumnNull("NumFunc_CalM")
-            Else
+            ' A null column leaves the matching objInfo property unassigned, because only a
+            ' non-null column is written to objInfo. Every nullable column below follows this pattern.
+            If Not MyBase.IsColumnNull("NumFunc_CalM") Then
                 objInfo.NumFunc_CalM = NumFunc_CalM
             End If
 
@@ -476,268 +474,182 @@ Partial Public MustInherit Class _CalculoMes
             ' these columns reaches the property getter directly.
             objInfo.QtdeHora_CalM = QtdeHora_CalM
 
-            If (MyBase.IsColumnNull("ValorProvento_CalM")) Then
-                MyBase.SetColumnNull("ValorProvento_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorProvento_CalM") Then
                 objInfo.ValorProvento_CalM = ValorProvento_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorDesconto_CalM")) Then
-                MyBase.SetColumnNull("ValorDesconto_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorDesconto_CalM") Then
                 objInfo.ValorDesconto_CalM = ValorDesconto_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorLiquido_CalM")) Then
-                MyBase.SetColumnNull("ValorLiquido_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorLiquido_CalM") Then
                 objInfo.ValorLiquido_CalM = ValorLiquido_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorFgts_CalM")) Then
-                MyBase.SetColumnNull("ValorFgts_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorFgts_CalM") Then
                 objInfo.ValorFgts_CalM = ValorFgts_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribFgts_CalM")) Then
-                MyBase.SetColumnNull("ValorTribFgts_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribFgts_CalM") Then
                 objInfo.ValorTribFgts_CalM = ValorTribFgts_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribInss_CalM")) Then
-                MyBase.SetColumnNull("ValorTribInss_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribInss_CalM") Then
                 objInfo.ValorTribInss_CalM = ValorTribInss_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribIrrf_CalM")) Then
-                MyBase.SetColumnNull("ValorTribIrrf_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrf_CalM") Then
                 objInfo.ValorTribIrrf_CalM = ValorTribIrrf_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribIrrfF_CalM")) Then
-                MyBase.SetColumnNull("ValorTribIrrfF_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrfF_CalM") Then
                 objInfo.ValorTribIrrfF_CalM = ValorTribIrrfF_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribInssF_CalM")) Then
-                MyBase.SetColumnNull("ValorTribInssF_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribInssF_CalM") Then
                 objInfo.ValorTribInssF_CalM = ValorTribInssF_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribInssD_CalM")) Then
-                MyBase.SetColumnNull("ValorTribInssD_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribInssD_CalM") Then
                 objInfo.ValorTribInssD_CalM = ValorTribInssD_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribIrrfD_CalM")) Then
-                MyBase.SetColumnNull("ValorTribIrrfD_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrfD_CalM") Then
                 objInfo.ValorTribIrrfD_CalM = ValorTribIrrfD_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorTribFgtsD_CalM")) Then
-                MyBase.SetColumnNull("ValorTribFgtsD_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribFgtsD_CalM") Then
                 objInfo.ValorTribFgtsD_CalM = ValorTribFgtsD_CalM
             End If
 
-            If (MyBase.IsColumnNull("CodSitF_CalM")) Then
-                MyBase.SetColumnNull("CodSitF_CalM")
-            Else
+            If Not MyBase.IsColumnNull("CodSitF_CalM") Then
                 objInfo.CodSitF_CalM = CodSitF_CalM
             End If
 
-            If (MyBase.IsColumnNull("NumCotaSalFam_CalM")) Then
-                MyBase.SetColumnNull("NumCotaSalFam_CalM")
-            Else
+            If Not MyBase.IsColumnNull("NumCotaSalFam_CalM") Then
                 objInfo.NumCotaSalFam_CalM = NumCotaSalFam_CalM
             End If
 
-            If (MyBase.IsColumnNull("NumFalta_CalM")) Then
-                MyBase.SetColumnNull("NumFalta_CalM")
-            Else
+            If Not MyBase.IsColumnNull("NumFalta_CalM") Then
                 objInfo.NumFalta_CalM = NumFalta_CalM
             End If
 
-            If (MyBase.IsColumnNull("PorcAliqIrrf_CalM")) Then
-                MyBase.SetColumnNull("PorcAliqIrrf_CalM")
-            Else
+            If Not MyBase.IsColumnNull("PorcAliqIrrf_CalM") Then
                 objInfo.PorcAliqIrrf_CalM = PorcAliqIrrf_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorDepIrrf_CalM")) Then
-                MyBase.SetColumnNull("ValorDepIrrf_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorDepIrrf_CalM") Then
                 objInfo.ValorDepIrrf_CalM = ValorDepIrrf_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorDespMedIrrf_CalM")) Then
-                MyBase.SetColumnNull("ValorDespMedIrrf_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorDespMedIrrf_CalM") Then
                 objInfo.ValorDespMedIrrf_CalM = ValorDespMedIrrf_CalM
             End If
 
             objInfo.QtdeHExtra_CalM = QtdeHExtra_CalM
 
-            If (MyBase.IsColumnNull("ValorRemuneracao_CalM")) Then
-                MyBase.SetColumnNull("ValorRemuneracao_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorRemuneracao_CalM") Then
                 objInfo.ValorRemuneracao_CalM = ValorRemuneracao_CalM
             End If
 
-            If (MyBase.IsColumnNull("UsrCad_CalM")) Then
-                MyBase.SetColumnNull("UsrCad_CalM")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_CalM") Then
                 objInfo.UsrCad_CalM = UsrCad_CalM
             End If
 
-            If (MyBase.IsColumnNull("DataCad_CalM")) Then
-                MyBase.SetColumnNull("DataCad_CalM")
-            Else
+            If Not MyBase.IsColumnNull("DataCad_CalM") Then
                 objInfo.DataCad_CalM = DataCad_CalM
             End If
 
-            If (MyBase.IsColumnNull("Empresa_CalM")) Then
-                MyBase.SetColumnNull("Empresa_CalM")
-            Else
+            If Not MyBase.IsColumnNull("Empresa_CalM") Then
                 objInfo.Empresa_CalM = Empresa_CalM
             End If
 
-            If (MyBase.IsColumnNull("Obra_CalM")) Then
-                MyBase.SetColumnNull("Obra_CalM")
-            Else
+            If Not MyBase.IsColumnNull("Obra_CalM") Then
                 objInfo.Obra_CalM = Obra_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorBruto_CalM")) Then
-                MyBase.SetColumnNull("ValorBruto_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorBruto_CalM") Then
                 objInfo.ValorBruto_CalM = ValorBruto_CalM
             End If
 
-            If (MyBase.IsColumnNull("CEIObra_CalM")) Then
-                MyBase.SetColumnNull("CEIObra_CalM")
-            Else
+            If Not MyBase.IsColumnNull("CEIObra_CalM") Then
                 objInfo.CEIObra_CalM = CEIObra_CalM
             End If
 
-            If (MyBase.IsColumnNull("QtdeRemuneracao_CalM")) Then
-                MyBase.SetColumnNull("QtdeRemuneracao_CalM")
-            Else
+            If Not MyBase.IsColumnNull("QtdeRemuneracao_CalM") Then
                 objInfo.QtdeRemuneracao_CalM = QtdeRemuneracao_CalM
             End If
 
-            If (MyBase.IsColumnNull("PorcAliqInss_CalM")) Then
-                MyBase.SetColumnNull("PorcAliqInss_CalM")
-            Else
+            If Not MyBase.IsColumnNull("PorcAliqInss_CalM") Then
                 objInfo.PorcAliqInss_CalM = PorcAliqInss_CalM
             End If
 
-            If (MyBase.IsColumnNull("NumProc_CalM")) Then
-                MyBase.SetColumnNull("NumProc_CalM")
-            Else
+            If Not MyBase.IsColumnNull("NumProc_CalM") Then
                 objInfo.NumProc_CalM = NumProc_CalM
             End If
 
-            If (MyBase.IsColumnNull("LancManual_CalM")) Then
-                MyBase.SetColumnNull("LancManual_CalM")
-            Else
+            If Not MyBase.IsColumnNull("LancManual_CalM") Then
                 objInfo.LancManual_CalM = LancManual_CalM
             End If
 
-            If (MyBase.IsColumnNull("EmpresaProc_CalM")) Then
-                MyBase.SetColumnNull("EmpresaProc_CalM")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaProc_CalM") Then
                 objInfo.EmpresaProc_CalM = EmpresaProc_CalM
             End If
 
-            If (MyBase.IsColumnNull("ObraProc_CalM")) Then
-                MyBase.SetColumnNull("ObraProc_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ObraProc_CalM") Then
                 objInfo.ObraProc_CalM = ObraProc_CalM
             End If
 
-            If (MyBase.IsColumnNull("DataPgto_CalM")) Then
-                MyBase.SetColumnNull("DataPgto_CalM")
-            Else
+            If Not MyBase.IsColumnNull("DataPgto_CalM") Then
                 objInfo.DataPgto_CalM = DataPgto_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorProvRemuneracao_CalM")) Then
-                MyBase.SetColumnNull("ValorProvRemuneracao_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorProvRemuneracao_CalM") Then
                 objInfo.ValorProvRemuneracao_CalM = ValorProvRemuneracao_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorDescRemuneracao_CalM")) Then
-                MyBase.SetColumnNull("ValorDescRemuneracao_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorDescRemuneracao_CalM") Then
                 objInfo.ValorDescRemuneracao_CalM = ValorDescRemuneracao_CalM
             End If
 
-            If (MyBase.IsColumnNull("ValorFgtsD_CalM")) Then
-                MyBase.SetColumnNull("ValorFgtsD_CalM")
-            Else
+            If Not MyBase.IsColumnNull("ValorFgtsD_CalM") Then
                 objInfo.ValorFgtsD_CalM = ValorFgtsD_CalM
             End If
 
-            If (MyBase.IsColumnNull("CAP_CalM")) Then
-                MyBase.SetColumnNull("CAP_CalM")
-            Else
+            If Not MyBase.IsColumnNull("CAP_CalM") Then
                 objInfo.CAP_CalM = CAP_CalM
             End If
 
             objInfo.DataPrevistaPgto_CalM = DataPrevistaPgto_CalM
             objInfo.ValSalBase_CalM = ValSalBase_CalM
 
-            If (MyBase.IsColumnNull("CodCargo_CalM")) Then
-                MyBase.SetColumnNull("CodCargo_CalM")
-            Else
+            If Not MyBase.IsColumnNull("CodCargo_CalM") Then
                 objInfo.CodCargo_CalM = CodCargo_CalM
             End If
 
-            If (MyBase.IsColumnNull("CodDep_CalM")) Then
-                MyBase.SetColumnNull("CodDep_CalM")
-            Else
+            If Not MyBase.IsColumnNull("CodDep_CalM") Then
                 objInfo.CodDep_CalM = CodDep_CalM
             End If
 
             objInfo.Reintegrado_CalM = Reintegrado_CalM
 
-            If (MyBase.IsColumnNull("BaseBrutaIRRF_CalM")) Then
-                MyBase.SetColumnNull("BaseBrutaIRRF_CalM")
-            Else
+            If Not MyBase.IsColumnNull("BaseBrutaIRRF_CalM") Then
                 objInfo.BaseBrutaIRRF_CalM = BaseBrutaIRRF_CalM
             End If
 
-            If (MyBase.IsColumnNull("VlrDedIRRFPensao_CalM")) Then
-                MyBase.SetColumnNull("VlrDedIRRFPensao_CalM")
-            Else
+            If Not MyBase.IsColumnNull("VlrDedIRRFPensao_CalM") Then
                 objInfo.VlrDedIRRFPensao_CalM = VlrDedIRRFPensao_CalM
             End If
 
-            If (MyBase.IsColumnNull("IndicaCalculoIRRF_CalM")) Then
-                MyBase.SetColumnNull("IndicaCalculoIRRF_CalM")
-            Else
+            If Not MyBase.IsColumnNull("IndicaCalculoIRRF_CalM") Then
                 objInfo.IndicaCalculoIRRF_CalM = IndicaCalculoIRRF_CalM
             End If
 
-            If (MyBase.IsColumnNull("BaseBrutaIRRFDifFerias_CalM")) Then
-                MyBase.SetColumnNull("BaseBrutaIRRFDifFerias_CalM")
-            Else
+            If Not MyBase.IsColumnNull("BaseBrutaIRRFDifFerias_CalM") Then
                 objInfo.BaseBrutaIRRFDifFerias_CalM = BaseBrutaIRRFDifFerias_CalM
             End If
 
-            If (MyBase.IsColumnNull("VlrDedIRRFPensaoDifFerias_CalM")) Then
-                MyBase.SetColumnNull("VlrDedIRRFPensaoDifFerias_CalM")
-            Else
+            If Not MyBase.IsColumnNull("VlrDedIRRFPensaoDifFerias_CalM") Then
                 objInfo.VlrDedIRRFPensaoDifFerias_CalM = VlrDedIRRFPensaoDifFerias_CalM
             End If
 

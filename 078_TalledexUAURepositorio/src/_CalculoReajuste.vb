@@ -1407,27 +1407,19 @@ Public MustInherit Class _CalculoReajuste
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             infoObj.NumCapRH_CalReaj = Me.NumCapRH_CalReaj
             infoObj.DataFolha_CalReaj = Me.DataFolha_CalReaj
-            If MyBase.IsColumnNull("ValLiquido_CalReaj") Then
-                MyBase.SetColumnNull("ValLiquido_CalReaj")
-            Else
+            If Not MyBase.IsColumnNull("ValLiquido_CalReaj") Then
                 infoObj.ValLiquido_CalReaj = Me.ValLiquido_CalReaj
             End If
 
-            If MyBase.IsColumnNull("UsrCad_CalReaj") Then
-                MyBase.SetColumnNull("UsrCad_CalReaj")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_CalReaj") Then
                 infoObj.UsrCad_CalReaj = Me.UsrCad_CalReaj
             End If
 
-            If MyBase.IsColumnNull("DataCad_CalReaj") Then
-                MyBase.SetColumnNull("DataCad_CalReaj")
-            Else
+            If Not MyBase.IsColumnNull("DataCad_CalReaj") Then
                 infoObj.DataCad_CalReaj = Me.DataCad_CalReaj
             End If
 
-            If MyBase.IsColumnNull("NumMovF_CalReaj") Then
-                MyBase.SetColumnNull("NumMovF_CalReaj")
-            Else
+            If Not MyBase.IsColumnNull("NumMovF_CalReaj") Then
                 infoObj.NumMovF_CalReaj = Me.NumMovF_CalReaj
             End If
 

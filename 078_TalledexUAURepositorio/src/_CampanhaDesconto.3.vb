@@ -264,71 +264,50 @@ Partial Public MustInherit Class _CampanhaDesconto
             objCampanhaDescontoInfo.Num_cd = Me.Num_cd
             objCampanhaDescontoInfo.Descr_cd = Me.Descr_cd
             objCampanhaDescontoInfo.ConfiguracaoPorEmpresa_dc = Me.ConfiguracaoPorEmpresa_dc
-            ' When the row's column is null, SetColumnNull is called on this entity, not on the
-            ' info, so the info property keeps its default for that column. The column names here
-            ' are string literals, so renaming a column means changing them as well as
-            ' CampanhaDescontoColumnNames.
-            If IsColumnNull("DataInicio_cd") Then
-                SetColumnNull("DataInicio_cd")
-            Else
+            ' When the row's column is null, the info property keeps its default for that column.
+            ' The column names here are string literals, so renaming a column means changing them
+            ' as well as CampanhaDescontoColumnNames.
+            If Not IsColumnNull("DataInicio_cd") Then
                 objCampanhaDescontoInfo.DataInicio_cd = Me.DataInicio_cd
             End If
 
-            If IsColumnNull("DataTermino_cd") Then
-                SetColumnNull("DataTermino_cd")
-            Else
+            If Not IsColumnNull("DataTermino_cd") Then
                 objCampanhaDescontoInfo.DataTermino_cd = Me.DataTermino_cd
             End If
 
             objCampanhaDescontoInfo.DataCad_cd = Me.DataCad_cd
             objCampanhaDescontoInfo.UsrCad_cd = Me.UsrCad_cd
             objCampanhaDescontoInfo.AtInat_cd = Me.AtInat_cd
-            If IsColumnNull("TipoDesconto_cd") Then
-                SetColumnNull("TipoDesconto_cd")
-            Else
+            If Not IsColumnNull("TipoDesconto_cd") Then
                 objCampanhaDescontoInfo.TipoDesconto_cd = Me.TipoDesconto_cd
             End If
 
-            If IsColumnNull("QtdeParcelasSemAtraso_cd") Then
-                SetColumnNull("QtdeParcelasSemAtraso_cd")
-            Else
+            If Not IsColumnNull("QtdeParcelasSemAtraso_cd") Then
                 objCampanhaDescontoInfo.QtdeParcelasSemAtraso_cd = Me.QtdeParcelasSemAtraso_cd
             End If
 
-            If IsColumnNull("Anexos_cd") Then
-                SetColumnNull("Anexos_cd")
-            Else
+            If Not IsColumnNull("Anexos_cd") Then
                 objCampanhaDescontoInfo.Anexos_cd = Me.Anexos_cd
             End If
 
-            If IsColumnNull("DataInicioVenda_cd") Then
-                SetColumnNull("DataInicioVenda_cd")
-            Else
+            If Not IsColumnNull("DataInicioVenda_cd") Then
                 objCampanhaDescontoInfo.DataInicioVenda_cd = Me.DataInicioVenda_cd
             End If
 
-            If IsColumnNull("DataTerminoVenda_cd") Then
-                SetColumnNull("DataTerminoVenda_cd")
-            Else
+            If Not IsColumnNull("DataTerminoVenda_cd") Then
                 objCampanhaDescontoInfo.DataTerminoVenda_cd = Me.DataTerminoVenda_cd
             End If
 
-            If IsColumnNull("QtdeParcelasRec_cd") Then
-                SetColumnNull("QtdeParcelasRec_cd")
-            Else
+            If Not IsColumnNull("QtdeParcelasRec_cd") Then
                 objCampanhaDescontoInfo.QtdeParcelasRec_cd = Me.QtdeParcelasRec_cd
             End If
 
             objCampanhaDescontoInfo.ValMinimoRecebimento_cd = Me.ValMinimoRecebimento_cd
-            If IsColumnNull("InadimplenciaInicial_cd") Then
-                SetColumnNull("InadimplenciaInicial_cd")
-            Else
+            If Not IsColumnNull("InadimplenciaInicial_cd") Then
                 objCampanhaDescontoInfo.InadimplenciaInicial_cd = Me.InadimplenciaInicial_cd
             End If
 
-            If IsColumnNull("InadimplenciaFinal_cd") Then
-                SetColumnNull("InadimplenciaFinal_cd")
-            Else
+            If Not IsColumnNull("InadimplenciaFinal_cd") Then
                 objCampanhaDescontoInfo.InadimplenciaFinal_cd = Me.InadimplenciaFinal_cd
             End If
 
@@ -337,15 +316,11 @@ Partial Public MustInherit Class _CampanhaDesconto
             objCampanhaDescontoInfo.PontuaAtrasadas_cd = Me.PontuaAtrasadas_cd
             objCampanhaDescontoInfo.PorcentagemDesconto_cd = Me.PorcentagemDesconto_cd
             objCampanhaDescontoInfo.DescontarQualParcela_cd = Me.DescontarQualParcela_cd
-            If IsColumnNull("VencimentoParcelaInicio_cd") Then
-                SetColumnNull("VencimentoParcelaInicio_cd")
-            Else
+            If Not IsColumnNull("VencimentoParcelaInicio_cd") Then
                 objCampanhaDescontoInfo.VencimentoParcelaInicio_cd = Me.VencimentoParcelaInicio_cd
             End If
 
-            If IsColumnNull("VencimentoParcelaFim_cd") Then
-                SetColumnNull("VencimentoParcelaFim_cd")
-            Else
+            If Not IsColumnNull("VencimentoParcelaFim_cd") Then
                 objCampanhaDescontoInfo.VencimentoParcelaFim_cd = Me.VencimentoParcelaFim_cd
             End If
 

@@ -800,14 +800,10 @@ Public MustInherit Class _CampanhaDescontoAliquotas
             info.Tipo_cda = Me.Tipo_cda 
             info.TipoObra_cda = Me.TipoObra_cda 
             ' A null instalment bound is not read, so the info field keeps its default.
-            If Me.IsColumnNull("ParcelaInicial_cda") Then
-                Me.SetColumnNull("ParcelaInicial_cda")
-            Else
+            If Not Me.IsColumnNull("ParcelaInicial_cda") Then
                 info.ParcelaInicial_cda = Me.ParcelaInicial_cda 
             End If
-            If Me.IsColumnNull("ParcelaFinal_cda") Then
-                Me.SetColumnNull("ParcelaFinal_cda")
-            Else
+            If Not Me.IsColumnNull("ParcelaFinal_cda") Then
                 info.ParcelaFinal_cda = Me.ParcelaFinal_cda 
             End If
             info.PorcDesconto_cda = Me.PorcDesconto_cda 

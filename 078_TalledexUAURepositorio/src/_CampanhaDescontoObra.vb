@@ -1211,15 +1211,11 @@ Public MustInherit Class _CampanhaDescontoObra
 			entity.Obra_cdo = Me.Obra_cdo
 
 		' A null column is left unset on the returned Info rather than given a default value.
-		If Me.IsColumnNull("DataCad_cdo") Then
-			Me.SetColumnNull("DataCad_cdo")
-		Else
+		If Not Me.IsColumnNull("DataCad_cdo") Then
 			entity.DataCad_cdo = Me.DataCad_cdo
 		End If
 
-		If Me.IsColumnNull("UsrCad_cdo") Then
-			Me.SetColumnNull("UsrCad_cdo")
-		Else
+		If Not Me.IsColumnNull("UsrCad_cdo") Then
 			entity.UsrCad_cdo = Me.UsrCad_cdo
 		End If
 		End If

@@ -1902,15 +1902,11 @@ MustInherit Public Class _CapRHBancoHoras
 			objCapRHBancoHorasInfo.TipoLanc_CapRhBH = Me.TipoLanc_CapRhBH
 			' When Quantidade or Anexos is NULL, the returned info keeps its default value for
 			' that field.
-			If MyBase.IsColumnNull("Quantidade_CapRhBH") Then
-				MyBase.SetColumnNull("Quantidade_CapRhBH") 
-			Else
+			If Not MyBase.IsColumnNull("Quantidade_CapRhBH") Then
 				objCapRHBancoHorasInfo.Quantidade_CapRhBH = Me.Quantidade_CapRhBH
 			End If
 			objCapRHBancoHorasInfo.StatusBanco_CapRhBH = Me.StatusBanco_CapRhBH
-			If MyBase.IsColumnNull("Anexos_CapRhBH") Then
-				MyBase.SetColumnNull("Anexos_CapRhBH") 
-			Else
+			If Not MyBase.IsColumnNull("Anexos_CapRhBH") Then
 				objCapRHBancoHorasInfo.Anexos_CapRhBH = Me.Anexos_CapRhBH
 			End If
 			objCapRHBancoHorasInfo.UsrAlt_CapRhBH = Me.UsrAlt_CapRhBH

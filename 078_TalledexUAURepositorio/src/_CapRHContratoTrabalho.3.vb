@@ -503,136 +503,92 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
             objCapRHContratoTrabalhoInfo.NumCapRH_CapRhCT = NumCapRH_CapRhCT
 
             ' A null column is left unset in the Info, so the Info keeps its own default for that
-            ' field. The SetColumnNull call writes to the current row, not to the Info.
-            If IsColumnNull("TpAdmissao_CapRhCT") = True Then
-                SetColumnNull("TpAdmissao_CapRhCT")
-            Else
+            ' field.
+            If Not IsColumnNull("TpAdmissao_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.TpAdmissao_CapRhCT = TpAdmissao_CapRhCT
             End If
 
-            If IsColumnNull("IndAdmissao_CapRhCT") = True Then
-                SetColumnNull("IndAdmissao_CapRhCT")
-            Else
+            If Not IsColumnNull("IndAdmissao_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.IndAdmissao_CapRhCT = IndAdmissao_CapRhCT
             End If
 
-            If IsColumnNull("NatAtividade_CapRhCT") = True Then
-                SetColumnNull("NatAtividade_CapRhCT")
-            Else
+            If Not IsColumnNull("NatAtividade_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.NatAtividade_CapRhCT = NatAtividade_CapRhCT
             End If
 
-            If IsColumnNull("DtTerminoContrato_CapRhCT") = True Then
-                SetColumnNull("DtTerminoContrato_CapRhCT")
-            Else
+            If Not IsColumnNull("DtTerminoContrato_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.DtTerminoContrato_CapRhCT = DtTerminoContrato_CapRhCT
             End If
 
-            If IsColumnNull("TrabTemporario_CapRhCT") = True Then
-                SetColumnNull("TrabTemporario_CapRhCT")
-            Else
+            If Not IsColumnNull("TrabTemporario_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.TrabTemporario_CapRhCT = TrabTemporario_CapRhCT
             End If
 
-            If IsColumnNull("MotivoContratacao_CapRhCT") = True Then
-                SetColumnNull("MotivoContratacao_CapRhCT")
-            Else
+            If Not IsColumnNull("MotivoContratacao_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.MotivoContratacao_CapRhCT = MotivoContratacao_CapRhCT
             End If
 
-            If IsColumnNull("CpfSubstituido_CapRhCT") = True Then
-                SetColumnNull("CpfSubstituido_CapRhCT")
-            Else
+            If Not IsColumnNull("CpfSubstituido_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.CpfSubstituido_CapRhCT = CpfSubstituido_CapRhCT
             End If
 
-            If IsColumnNull("UsrAlt_CapRhCT") = True Then
-                SetColumnNull("UsrAlt_CapRhCT")
-            Else
+            If Not IsColumnNull("UsrAlt_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.UsrAlt_CapRhCT = UsrAlt_CapRhCT
             End If
 
-            If IsColumnNull("DataAlt_CapRhCT") = True Then
-                SetColumnNull("DataAlt_CapRhCT")
-            Else
+            If Not IsColumnNull("DataAlt_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.DataAlt_CapRhCT = DataAlt_CapRhCT
             End If
 
-            If IsColumnNull("TipoRegPrev_CapRhCT") = True Then
-                SetColumnNull("TipoRegPrev_CapRhCT")
-            Else
+            If Not IsColumnNull("TipoRegPrev_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.TipoRegPrev_CapRhCT = TipoRegPrev_CapRhCT
             End If
 
-            If IsColumnNull("TipoRegTrab_CapRhCT") = True Then
-                SetColumnNull("TipoRegTrab_CapRhCT")
-            Else
+            If Not IsColumnNull("TipoRegTrab_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.TipoRegTrab_CapRhCT = TipoRegTrab_CapRhCT
             End If
 
-            If IsColumnNull("CotaDeficiencia_CapRhCT") = True Then
-                SetColumnNull("CotaDeficiencia_CapRhCT")
-            Else
+            If Not IsColumnNull("CotaDeficiencia_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.CotaDeficiencia_CapRhCT = CotaDeficiencia_CapRhCT
             End If
 
-            If IsColumnNull("JustificativaContratacao_CapRhCT") = True Then
-                SetColumnNull("JustificativaContratacao_CapRhCT")
-            Else
+            If Not IsColumnNull("JustificativaContratacao_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.JustificativaContratacao_CapRhCT = JustificativaContratacao_CapRhCT
             End If
 
-            If IsColumnNull("DescSalarioVariavel_CapRhCT") = True Then
-                SetColumnNull("DescSalarioVariavel_CapRhCT")
-            Else
+            If Not IsColumnNull("DescSalarioVariavel_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.DescSalarioVariavel_CapRhCT = DescSalarioVariavel_CapRhCT
             End If
 
-            If IsColumnNull("EmpEduc_CapRhCT") = True Then
-                SetColumnNull("EmpEduc_CapRhCT")
-            Else
+            If Not IsColumnNull("EmpEduc_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.EmpEduc_CapRhCT = EmpEduc_CapRhCT
             End If
 
-            If IsColumnNull("NumEntEduc_CapRhCT") = True Then
-                SetColumnNull("NumEntEduc_CapRhCT")
-            Else
+            If Not IsColumnNull("NumEntEduc_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.NumEntEduc_CapRhCT = NumEntEduc_CapRhCT
             End If
 
-            If IsColumnNull("MtvDesligTSV_CapRhCT") = True Then
-                SetColumnNull("MtvDesligTSV_CapRhCT")
-            Else
+            If Not IsColumnNull("MtvDesligTSV_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.MtvDesligTSV_CapRhCT = MtvDesligTSV_CapRhCT
             End If
 
-            If IsColumnNull("ClauAsseg_CapRhCT") = True Then
-                SetColumnNull("ClauAsseg_CapRhCT")
-            Else
+            If Not IsColumnNull("ClauAsseg_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.ClauAsseg_CapRhCT = ClauAsseg_CapRhCT
             End If
 
-            If IsColumnNull("TmpParc_CapRhCT") = True Then
-                SetColumnNull("TmpParc_CapRhCT")
-            Else
+            If Not IsColumnNull("TmpParc_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.TmpParc_CapRhCT = TmpParc_CapRhCT
             End If
 
-            If IsColumnNull("JustificativaProrrogacao_CapRhCT") = True Then
-                SetColumnNull("JustificativaProrrogacao_CapRhCT")
-            Else
+            If Not IsColumnNull("JustificativaProrrogacao_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.JustificativaProrrogacao_CapRhCT = JustificativaProrrogacao_CapRhCT
             End If
 
-            If IsColumnNull("ObjetoDeterminante_CapRhCT") = True Then
-                SetColumnNull("ObjetoDeterminante_CapRhCT")
-            Else
+            If Not IsColumnNull("ObjetoDeterminante_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.ObjetoDeterminante_CapRhCT = ObjetoDeterminante_CapRhCT
             End If
 
-            If IsColumnNull("NrProcTrab_CapRhCT") = True Then
-                SetColumnNull("NrProcTrab_CapRhCT")
-            Else
+            If Not IsColumnNull("NrProcTrab_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.NrProcTrab_CapRhCT = NrProcTrab_CapRhCT
             End If
 
@@ -640,15 +596,11 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
             ' the unset path used by the other columns.
             objCapRHContratoTrabalhoInfo.MatriculaTSVE_CapRhCT = MatriculaTSVE_CapRhCT
 
-            If IsColumnNull("CodPesEntQualificadora_CapRhCT") = True Then
-                SetColumnNull("CodPesEntQualificadora_CapRhCT")
-            Else
+            If Not IsColumnNull("CodPesEntQualificadora_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.CodPesEntQualificadora_CapRhCT = CodPesEntQualificadora_CapRhCT
             End If
 
-            If IsColumnNull("CodPesEstAtivPratica_CapRhCT") = True Then
-                SetColumnNull("CodPesEstAtivPratica_CapRhCT")
-            Else
+            If Not IsColumnNull("CodPesEstAtivPratica_CapRhCT") Then
                 objCapRHContratoTrabalhoInfo.CodPesEstAtivPratica_CapRhCT = CodPesEstAtivPratica_CapRhCT
             End If
 
@@ -664,9 +616,9 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
     Partial Public Class CapRHContratoTrabalhoColumnNames
 
         ''' <summary>
-        ''' These strings must match the literal column names passed to IsColumnNull and
-        ''' SetColumnNull in GetInfoData. Renaming a column means changing both places and the
-        ''' matching parameter name.
+        ''' These strings must match the literal column names passed to IsColumnNull in
+        ''' GetInfoData. Renaming a column means changing both places and the matching parameter
+        ''' name.
         ''' </summary>
         Public ReadOnly Property NumCapRH_CapRhCT() As String
             Get

@@ -837,15 +837,11 @@ Public MustInherit Class _CapRHEstagiario
 			objCapRHEstagiarioInfo.NivEstagio_CapRhEst = Me.NivEstagio_CapRhEst
 			
 			' For a null column, the info object's value for that column is left unassigned.
-			If Me.IsColumnNull("AreaAtuacao_CapRhEst") Then
-				SetColumnNull("AreaAtuacao_CapRhEst")
-			Else
+			If Not Me.IsColumnNull("AreaAtuacao_CapRhEst") Then
 				objCapRHEstagiarioInfo.AreaAtuacao_CapRhEst = Me.AreaAtuacao_CapRhEst
 			End If
 			
-			If Me.IsColumnNull("NrApol_CapRhEst") Then
-				SetColumnNull("NrApol_CapRhEst")
-			Else
+			If Not Me.IsColumnNull("NrApol_CapRhEst") Then
 				objCapRHEstagiarioInfo.NrApol_CapRhEst = Me.NrApol_CapRhEst
 			End If
 			

@@ -1168,7 +1168,7 @@ Public MustInherit Class _CapRHTransferencia
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new CapRHTransferenciaInfo. Columns with a null branch
+    ''' Copies the current row into a new CapRHTransferenciaInfo. Columns with a null check
     ''' below are skipped when NULL; the others are read through the typed properties.
     ''' </summary>
     Public Function GetInfoData() As CapRHTransferenciaInfo
@@ -1185,46 +1185,33 @@ Public MustInherit Class _CapRHTransferencia
             objCapRHTransferencia.ObraDestino_CapRhTra = Me.ObraDestino_CapRhTra
             objCapRHTransferencia.DataInicio_CapRhTra = Me.DataInicio_CapRhTra
 
-            ' A null column is not copied and stays at the Info's own default. The
-            ' SetColumnNull call targets this entity's current row, which is already null.
-            If (Me.IsColumnNull("TipoAdmOrigem_CapRhTra")) Then
-                Me.SetColumnNull("TipoAdmOrigem_CapRhTra")
-            Else
+            ' A null column is not copied and stays at the Info's own default.
+            If Not Me.IsColumnNull("TipoAdmOrigem_CapRhTra") Then
                 objCapRHTransferencia.TipoAdmOrigem_CapRhTra = Me.TipoAdmOrigem_CapRhTra
             End If
 
-            If (Me.IsColumnNull("TipoAdmDestino_CapRhTra")) Then
-                Me.SetColumnNull("TipoAdmDestino_CapRhTra")
-            Else
+            If Not Me.IsColumnNull("TipoAdmDestino_CapRhTra") Then
                 objCapRHTransferencia.TipoAdmDestino_CapRhTra = Me.TipoAdmDestino_CapRhTra
             End If
 
-            If (Me.IsColumnNull("DataTermino_CapRhTra")) Then
-                Me.SetColumnNull("DataTermino_CapRhTra")
-            Else
+            If Not Me.IsColumnNull("DataTermino_CapRhTra") Then
                 objCapRHTransferencia.DataTermino_CapRhTra = Me.DataTermino_CapRhTra
             End If
 
-            If (Me.IsColumnNull("Observacao_CapRhTra")) Then
-                Me.SetColumnNull("Observacao_CapRhTra")
-            Else
+            If Not Me.IsColumnNull("Observacao_CapRhTra") Then
                 objCapRHTransferencia.Observacao_CapRhTra = Me.Observacao_CapRhTra
             End If
 
             objCapRHTransferencia.UsrAlt_CapRhTra = Me.UsrAlt_CapRhTra
             objCapRHTransferencia.DataAlt_CapRhTra = Me.DataAlt_CapRhTra
 
-            If (Me.IsColumnNull("MatriculaOrigem_CapRhTra")) Then
-                Me.SetColumnNull("MatriculaOrigem_CapRhTra")
-            Else
+            If Not Me.IsColumnNull("MatriculaOrigem_CapRhTra") Then
                 objCapRHTransferencia.MatriculaOrigem_CapRhTra = Me.MatriculaOrigem_CapRhTra
             End If
 
             objCapRHTransferencia.ESocial_CapRhTra = Me.ESocial_CapRhTra
 
-            If (Me.IsColumnNull("MotivoDeslig_CapRhTra")) Then
-                Me.SetColumnNull("MotivoDeslig_CapRhTra")
-            Else
+            If Not Me.IsColumnNull("MotivoDeslig_CapRhTra") Then
                 objCapRHTransferencia.MotivoDeslig_CapRhTra = Me.MotivoDeslig_CapRhTra
             End If
 

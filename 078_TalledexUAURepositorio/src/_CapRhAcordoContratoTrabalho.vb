@@ -3169,9 +3169,7 @@ Public MustInherit Class _CapRhAcordoContratoTrabalho
         ' case, and then a blank info is returned.
         If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
-            If (MyBase.IsColumnNull("Anexo_CapRhACT") = True) Then
-                MyBase.SetColumnNull("Anexo_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("Anexo_CapRhACT") Then
                 objReturn.Anexo_CapRhACT = Me.Anexo_CapRhACT
             End If
 
@@ -3197,39 +3195,27 @@ Public MustInherit Class _CapRhAcordoContratoTrabalho
 
             objReturn.DataFinalAcordo_CapRhACT = Me.DataFinalAcordo_CapRhACT
 
-            If (MyBase.IsColumnNull("PorcAjudaCompensatoria_CapRhACT") = True) Then
-                MyBase.SetColumnNull("PorcAjudaCompensatoria_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("PorcAjudaCompensatoria_CapRhACT") Then
                 objReturn.PorcAjudaCompensatoria_CapRhACT = Me.PorcAjudaCompensatoria_CapRhACT
             End If
 
-            If (MyBase.IsColumnNull("PorcReducaoCargaHoraria_CapRhACT") = True) Then
-                MyBase.SetColumnNull("PorcReducaoCargaHoraria_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("PorcReducaoCargaHoraria_CapRhACT") Then
                 objReturn.PorcReducaoCargaHoraria_CapRhACT = Me.PorcReducaoCargaHoraria_CapRhACT
             End If
 
-            If (MyBase.IsColumnNull("DataInterrupcao_CapRhACT") = True) Then
-                MyBase.SetColumnNull("DataInterrupcao_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("DataInterrupcao_CapRhACT") Then
                 objReturn.DataInterrupcao_CapRhACT = Me.DataInterrupcao_CapRhACT
             End If
 
-            If (MyBase.IsColumnNull("DataCancelamento_CapRhACT") = True) Then
-                MyBase.SetColumnNull("DataCancelamento_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("DataCancelamento_CapRhACT") Then
                 objReturn.DataCancelamento_CapRhACT = Me.DataCancelamento_CapRhACT
             End If
 
-            If (MyBase.IsColumnNull("DataGeracaoBEM_CapRhACT") = True) Then
-                MyBase.SetColumnNull("DataGeracaoBEM_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("DataGeracaoBEM_CapRhACT") Then
                 objReturn.DataGeracaoBEM_CapRhACT = Me.DataGeracaoBEM_CapRhACT
             End If
 
-            If (MyBase.IsColumnNull("NomeArquivo_CapRhACT") = True) Then
-                MyBase.SetColumnNull("NomeArquivo_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("NomeArquivo_CapRhACT") Then
                 objReturn.NomeArquivo_CapRhACT = Me.NomeArquivo_CapRhACT
             End If
 
@@ -3239,15 +3225,11 @@ Public MustInherit Class _CapRhAcordoContratoTrabalho
 
             objReturn.UsrCad_CapRhACT = Me.UsrCad_CapRhACT
 
-            If (MyBase.IsColumnNull("NumMotLF_CapRhACT") = True) Then
-                MyBase.SetColumnNull("NumMotLF_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("NumMotLF_CapRhACT") Then
                 objReturn.NumMotLF_CapRhACT = Me.NumMotLF_CapRhACT
             End If
 
-            If (MyBase.IsColumnNull("NumLF_CapRhACT") = True) Then
-                MyBase.SetColumnNull("NumLF_CapRhACT")
-            Else
+            If Not MyBase.IsColumnNull("NumLF_CapRhACT") Then
                 objReturn.NumLF_CapRhACT = Me.NumLF_CapRhACT
             End If
 

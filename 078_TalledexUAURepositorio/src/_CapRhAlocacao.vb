@@ -1560,9 +1560,7 @@ Public MustInherit Class _CapRhAlocacao
 		Dim CapRhAlocacaoInfo As CapRhAlocacaoInfo = New CapRhAlocacaoInfo()
 
 		If DefaultView.EOF = False AndAlso DefaultView.BOF = False Then
-			If MyBase.IsColumnNull(ColumnNames.Anexo_CapRhAloc) Then
-				MyBase.SetColumnNull(ColumnNames.Anexo_CapRhAloc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexo_CapRhAloc) Then
 				CapRhAlocacaoInfo.Anexo_CapRhAloc = Me.Anexo_CapRhAloc
 			End If
 

@@ -630,18 +630,14 @@ Public MustInherit Class _CapRhAlocacaoConfig
         Dim objCapRhAlocacaoConfigInfo As CapRhAlocacaoConfigInfo = New CapRhAlocacaoConfigInfo
 
         If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
-            If MyBase.IsColumnNull("Anexo_CapRhAlocC") Then
-                Me.SetColumnNull("Anexo_CapRhAlocC")
-            Else
+            If Not MyBase.IsColumnNull("Anexo_CapRhAlocC") Then
                 objCapRhAlocacaoConfigInfo.Anexo_CapRhAlocC = Me.Anexo_CapRhAlocC
             End If
             objCapRhAlocacaoConfigInfo.Num_CapRhAlocC = Me.Num_CapRhAlocC
             objCapRhAlocacaoConfigInfo.Empresa_CapRhAlocC = Me.Empresa_CapRhAlocC
             objCapRhAlocacaoConfigInfo.AlocacaoDiasTrabDesc_CapRhAlocC = Me.AlocacaoDiasTrabDesc_CapRhAlocC
             objCapRhAlocacaoConfigInfo.DataInicio_CapRhAlocC = Me.DataInicio_CapRhAlocC
-            If MyBase.IsColumnNull("DataTermino_CapRhAlocC") Then
-                Me.SetColumnNull("DataTermino_CapRhAlocC")
-            Else
+            If Not MyBase.IsColumnNull("DataTermino_CapRhAlocC") Then
                 objCapRhAlocacaoConfigInfo.DataTermino_CapRhAlocC = Me.DataTermino_CapRhAlocC
             End If
             objCapRhAlocacaoConfigInfo.DataCad_CapRhAlocC = Me.DataCad_CapRhAlocC

@@ -1260,9 +1260,7 @@ Public MustInherit Class _CapRhEmpresa
 			objCapRhEmpresa.NumCapRh_CapEmp = Me.NumCapRh_CapEmp
 			objCapRhEmpresa.Empresa_CapEmp = Me.Empresa_CapEmp
 			objCapRhEmpresa.DataFolha_CapEmp = Me.DataFolha_CapEmp
-			If Me.IsColumnNull(ColumnNames.Obra_CapEmp) Then
-				Me.SetColumnNull(ColumnNames.Obra_CapEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Obra_CapEmp) Then
 				objCapRhEmpresa.Obra_CapEmp = Me.Obra_CapEmp
 			End If
 			objCapRhEmpresa.ContabilizaPagadora_CapEmp = Me.ContabilizaPagadora_CapEmp

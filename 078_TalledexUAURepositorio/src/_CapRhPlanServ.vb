@@ -798,9 +798,7 @@ Partial Public MustInherit Class _CapRhPlanServ
             objInfo.DataAlt_RhServ = DataAlt_RhServ
             objInfo.UsrAlt_RhServ = UsrAlt_RhServ
             ' A null NumMovF_RhServ leaves the info's field unassigned.
-            If MyBase.IsColumnNull(ColumnNames.NumMovF_RhServ) Then
-                MyBase.SetColumnNull(ColumnNames.NumMovF_RhServ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumMovF_RhServ) Then
                 objInfo.NumMovF_RhServ = NumMovF_RhServ
             End If
         End If

@@ -908,9 +908,7 @@ Public MustInherit Class _CapRhPlanServEst
             objCapRhPlanServEstInfo.Contrato_RhServEst = Me.Contrato_RhServEst
             objCapRhPlanServEstInfo.Sequencia_RhServEst = Me.Sequencia_RhServEst
             ' When the column is null, the Info's Qtde_RhServEst is left unassigned.
-            If Me.IsColumnNull("Qtde_RhServEst") Then
-                Me.SetColumnNull("Qtde_RhServEst")
-            Else
+            If Not Me.IsColumnNull("Qtde_RhServEst") Then
                 objCapRhPlanServEstInfo.Qtde_RhServEst = Me.Qtde_RhServEst
             End If
 

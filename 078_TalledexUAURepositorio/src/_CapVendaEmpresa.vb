@@ -494,9 +494,7 @@ Public MustInherit Class _CapVendaEmpresa
 			objCapVendaEmpresaInfo.Configuracao_cve = Configuracao_cve
 
 			' When CAP_cve is NULL the property is left unset on the returned object.
-			If MyBase.IsColumnNull(_CapVendaEmpresa.ColumnNames.CAP_cve) Then
-				MyBase.SetColumnNull(_CapVendaEmpresa.ColumnNames.CAP_cve)
-			Else
+			If Not MyBase.IsColumnNull(_CapVendaEmpresa.ColumnNames.CAP_cve) Then
 				objCapVendaEmpresaInfo.CAP_cve = CAP_cve
 			End If
 		End If

@@ -138,576 +138,388 @@ Partial Public MustInherit Class _CapacitacaoRH
             objInfo.Num_CapRH = Num_CapRH
             ' Each nullable column follows the same pattern. When the column is null, the info
             ' field is not assigned and keeps its default. Otherwise the row value is copied.
-            If IsColumnNull("CodPes_CapRH") Then
-                SetColumnNull("CodPes_CapRH")
-            Else
+            If Not IsColumnNull("CodPes_CapRH") Then
                 objInfo.CodPes_CapRH = CodPes_CapRH
             End If
 
-            If IsColumnNull("DtAdimissao_CapRH") Then
-                SetColumnNull("DtAdimissao_CapRH")
-            Else
+            If Not IsColumnNull("DtAdimissao_CapRH") Then
                 objInfo.DtAdimissao_CapRH = DtAdimissao_CapRH
             End If
 
-            If IsColumnNull("DtDemissao_CapRH") Then
-                SetColumnNull("DtDemissao_CapRH")
-            Else
+            If Not IsColumnNull("DtDemissao_CapRH") Then
                 objInfo.DtDemissao_CapRH = DtDemissao_CapRH
             End If
 
-            If IsColumnNull("MotivoDemi_CapRH") Then
-                SetColumnNull("MotivoDemi_CapRH")
-            Else
+            If Not IsColumnNull("MotivoDemi_CapRH") Then
                 objInfo.MotivoDemi_CapRH = MotivoDemi_CapRH
             End If
 
-            If IsColumnNull("Curr_CapRH") Then
-                SetColumnNull("Curr_CapRH")
-            Else
+            If Not IsColumnNull("Curr_CapRH") Then
                 objInfo.Curr_CapRH = Curr_CapRH
             End If
 
-            If IsColumnNull("Anexos_CapRH") Then
-                SetColumnNull("Anexos_CapRH")
-            Else
+            If Not IsColumnNull("Anexos_CapRH") Then
                 objInfo.Anexos_CapRH = Anexos_CapRH
             End If
 
-            If IsColumnNull("PorcAdiant_CapRH") Then
-                SetColumnNull("PorcAdiant_CapRH")
-            Else
+            If Not IsColumnNull("PorcAdiant_CapRH") Then
                 objInfo.PorcAdiant_CapRH = PorcAdiant_CapRH
             End If
 
-            If IsColumnNull("Adiant_CapRH") Then
-                SetColumnNull("Adiant_CapRH")
-            Else
+            If Not IsColumnNull("Adiant_CapRH") Then
                 objInfo.Adiant_CapRH = Adiant_CapRH
             End If
 
-            If IsColumnNull("Empresa_CapRH") Then
-                SetColumnNull("Empresa_CapRH")
-            Else
+            If Not IsColumnNull("Empresa_CapRH") Then
                 objInfo.Empresa_CapRH = Empresa_CapRH
             End If
 
-            If IsColumnNull("Obra_CapRH") Then
-                SetColumnNull("Obra_CapRH")
-            Else
+            If Not IsColumnNull("Obra_CapRH") Then
                 objInfo.Obra_CapRH = Obra_CapRH
             End If
 
-            If IsColumnNull("CodSitR_CapRH") Then
-                SetColumnNull("CodSitR_CapRH")
-            Else
+            If Not IsColumnNull("CodSitR_CapRH") Then
                 objInfo.CodSitR_CapRH = CodSitR_CapRH
             End If
 
-            If IsColumnNull("CodCTrab_CapRH") Then
-                SetColumnNull("CodCTrab_CapRH")
-            Else
+            If Not IsColumnNull("CodCTrab_CapRH") Then
                 objInfo.CodCTrab_CapRH = CodCTrab_CapRH
             End If
 
-            If IsColumnNull("CodSitF_CapRH") Then
-                SetColumnNull("CodSitF_CapRH")
-            Else
+            If Not IsColumnNull("CodSitF_CapRH") Then
                 objInfo.CodSitF_CapRH = CodSitF_CapRH
             End If
 
-            If IsColumnNull("CodPesSind_CapRh") Then
-                SetColumnNull("CodPesSind_CapRh")
-            Else
+            If Not IsColumnNull("CodPesSind_CapRh") Then
                 objInfo.CodPesSind_CapRh = CodPesSind_CapRh
             End If
 
-            If IsColumnNull("CodRes_CapRh") Then
-                SetColumnNull("CodRes_CapRh")
-            Else
+            If Not IsColumnNull("CodRes_CapRh") Then
                 objInfo.CodRes_CapRh = CodRes_CapRh
             End If
 
-            If IsColumnNull("CodVinc_CapRh") Then
-                SetColumnNull("CodVinc_CapRh")
-            Else
+            If Not IsColumnNull("CodVinc_CapRh") Then
                 objInfo.CodVinc_CapRh = CodVinc_CapRh
             End If
 
-            If IsColumnNull("CodMov_CapRh") Then
-                SetColumnNull("CodMov_CapRh")
-            Else
+            If Not IsColumnNull("CodMov_CapRh") Then
                 objInfo.CodMov_CapRh = CodMov_CapRh
             End If
 
-            If IsColumnNull("CodCargo_CapRh") Then
-                SetColumnNull("CodCargo_CapRh")
-            Else
+            If Not IsColumnNull("CodCargo_CapRh") Then
                 objInfo.CodCargo_CapRh = CodCargo_CapRh
             End If
 
-            If IsColumnNull("NumFunc_CapRh") Then
-                SetColumnNull("NumFunc_CapRh")
-            Else
+            If Not IsColumnNull("NumFunc_CapRh") Then
                 objInfo.NumFunc_CapRh = NumFunc_CapRh
             End If
 
-            If IsColumnNull("MatFunc_CapRh") Then
-                SetColumnNull("MatFunc_CapRh")
-            Else
+            If Not IsColumnNull("MatFunc_CapRh") Then
                 objInfo.MatFunc_CapRh = MatFunc_CapRh
             End If
 
-            If IsColumnNull("PisPasep_CapRh") Then
-                SetColumnNull("PisPasep_CapRh")
-            Else
+            If Not IsColumnNull("PisPasep_CapRh") Then
                 objInfo.PisPasep_CapRh = PisPasep_CapRh
             End If
 
-            If IsColumnNull("SerieCT_CapRh") Then
-                SetColumnNull("SerieCT_CapRh")
-            Else
+            If Not IsColumnNull("SerieCT_CapRh") Then
                 objInfo.SerieCT_CapRh = SerieCT_CapRh
             End If
 
-            If IsColumnNull("NacaoCT_CapRh") Then
-                SetColumnNull("NacaoCT_CapRh")
-            Else
+            If Not IsColumnNull("NacaoCT_CapRh") Then
                 objInfo.NacaoCT_CapRh = NacaoCT_CapRh
             End If
 
-            If IsColumnNull("UfCt_CapRh") Then
-                SetColumnNull("UfCt_CapRh")
-            Else
+            If Not IsColumnNull("UfCt_CapRh") Then
                 objInfo.UfCt_CapRh = UfCt_CapRh
             End If
 
-            If IsColumnNull("ContSindical_CapRh") Then
-                SetColumnNull("ContSindical_CapRh")
-            Else
+            If Not IsColumnNull("ContSindical_CapRh") Then
                 objInfo.ContSindical_CapRh = ContSindical_CapRh
             End If
 
-            If IsColumnNull("ContSindicalMes_CapRh") Then
-                SetColumnNull("ContSindicalMes_CapRh")
-            Else
+            If Not IsColumnNull("ContSindicalMes_CapRh") Then
                 objInfo.ContSindicalMes_CapRh = ContSindicalMes_CapRh
             End If
 
-            If IsColumnNull("ContInss_CapRh") Then
-                SetColumnNull("ContInss_CapRh")
-            Else
+            If Not IsColumnNull("ContInss_CapRh") Then
                 objInfo.ContInss_CapRh = ContInss_CapRh
             End If
 
-            If IsColumnNull("OptFGTS_CapRh") Then
-                SetColumnNull("OptFGTS_CapRh")
-            Else
+            If Not IsColumnNull("OptFGTS_CapRh") Then
                 objInfo.OptFGTS_CapRh = OptFGTS_CapRh
             End If
 
-            If IsColumnNull("DataOpcFgts_CapRh") Then
-                SetColumnNull("DataOpcFgts_CapRh")
-            Else
+            If Not IsColumnNull("DataOpcFgts_CapRh") Then
                 objInfo.DataOpcFgts_CapRh = DataOpcFgts_CapRh
             End If
 
-            If IsColumnNull("DataRetFgts_CapRh") Then
-                SetColumnNull("DataRetFgts_CapRh")
-            Else
+            If Not IsColumnNull("DataRetFgts_CapRh") Then
                 objInfo.DataRetFgts_CapRh = DataRetFgts_CapRh
             End If
 
-            If IsColumnNull("TipoSal_CapRh") Then
-                SetColumnNull("TipoSal_CapRh")
-            Else
+            If Not IsColumnNull("TipoSal_CapRh") Then
                 objInfo.TipoSal_CapRh = TipoSal_CapRh
             End If
 
-            If IsColumnNull("HoraTrab_CapRh") Then
-                SetColumnNull("HoraTrab_CapRh")
-            Else
+            If Not IsColumnNull("HoraTrab_CapRh") Then
                 objInfo.HoraTrab_CapRh = HoraTrab_CapRh
             End If
 
-            If IsColumnNull("DataRescisao_CapRh") Then
-                SetColumnNull("DataRescisao_CapRh")
-            Else
+            If Not IsColumnNull("DataRescisao_CapRh") Then
                 objInfo.DataRescisao_CapRh = DataRescisao_CapRh
             End If
 
-            If IsColumnNull("AdicAdiant_CapRh") Then
-                SetColumnNull("AdicAdiant_CapRh")
-            Else
+            If Not IsColumnNull("AdicAdiant_CapRh") Then
                 objInfo.AdicAdiant_CapRh = AdicAdiant_CapRh
             End If
 
-            If IsColumnNull("FeriasVenc_CapRh") Then
-                SetColumnNull("FeriasVenc_CapRh")
-            Else
+            If Not IsColumnNull("FeriasVenc_CapRh") Then
                 objInfo.FeriasVenc_CapRh = FeriasVenc_CapRh
             End If
 
-            If IsColumnNull("DepIrrf_CapRh") Then
-                SetColumnNull("DepIrrf_CapRh")
-            Else
+            If Not IsColumnNull("DepIrrf_CapRh") Then
                 objInfo.DepIrrf_CapRh = DepIrrf_CapRh
             End If
 
-            If IsColumnNull("DepSalFam_CapRh") Then
-                SetColumnNull("DepSalFam_CapRh")
-            Else
+            If Not IsColumnNull("DepSalFam_CapRh") Then
                 objInfo.DepSalFam_CapRh = DepSalFam_CapRh
             End If
 
-            If IsColumnNull("HoraTrabSem_CapRh") Then
-                SetColumnNull("HoraTrabSem_CapRh")
-            Else
+            If Not IsColumnNull("HoraTrabSem_CapRh") Then
                 objInfo.HoraTrabSem_CapRh = HoraTrabSem_CapRh
             End If
 
-            If IsColumnNull("BaseInss_Caprh") Then
-                SetColumnNull("BaseInss_Caprh")
-            Else
+            If Not IsColumnNull("BaseInss_Caprh") Then
                 objInfo.BaseInss_Caprh = BaseInss_Caprh
             End If
 
-            If IsColumnNull("RecInss_CapRh") Then
-                SetColumnNull("RecInss_CapRh")
-            Else
+            If Not IsColumnNull("RecInss_CapRh") Then
                 objInfo.RecInss_CapRh = RecInss_CapRh
             End If
 
-            If IsColumnNull("BaseIrrf_CapRh") Then
-                SetColumnNull("BaseIrrf_CapRh")
-            Else
+            If Not IsColumnNull("BaseIrrf_CapRh") Then
                 objInfo.BaseIrrf_CapRh = BaseIrrf_CapRh
             End If
 
-            If IsColumnNull("RecIrrf_CapRh") Then
-                SetColumnNull("RecIrrf_CapRh")
-            Else
+            If Not IsColumnNull("RecIrrf_CapRh") Then
                 objInfo.RecIrrf_CapRh = RecIrrf_CapRh
             End If
 
-            If IsColumnNull("VerbaFixa_CapRh") Then
-                SetColumnNull("VerbaFixa_CapRh")
-            Else
+            If Not IsColumnNull("VerbaFixa_CapRh") Then
                 objInfo.VerbaFixa_CapRh = VerbaFixa_CapRh
             End If
 
-            If IsColumnNull("Dependente_CapRh") Then
-                SetColumnNull("Dependente_CapRh")
-            Else
+            If Not IsColumnNull("Dependente_CapRh") Then
                 objInfo.Dependente_CapRh = Dependente_CapRh
             End If
 
-            If IsColumnNull("ArredAnt_CapRh") Then
-                SetColumnNull("ArredAnt_CapRh")
-            Else
+            If Not IsColumnNull("ArredAnt_CapRh") Then
                 objInfo.ArredAnt_CapRh = ArredAnt_CapRh
             End If
 
-            If IsColumnNull("NumCartao_CapRh") Then
-                SetColumnNull("NumCartao_CapRh")
-            Else
+            If Not IsColumnNull("NumCartao_CapRh") Then
                 objInfo.NumCartao_CapRh = NumCartao_CapRh
             End If
 
-            If IsColumnNull("PorcAlim_CapRh") Then
-                SetColumnNull("PorcAlim_CapRh")
-            Else
+            If Not IsColumnNull("PorcAlim_CapRh") Then
                 objInfo.PorcAlim_CapRh = PorcAlim_CapRh
             End If
 
-            If IsColumnNull("CartaoPonto_CapRh") Then
-                SetColumnNull("CartaoPonto_CapRh")
-            Else
+            If Not IsColumnNull("CartaoPonto_CapRh") Then
                 objInfo.CartaoPonto_CapRh = CartaoPonto_CapRh
             End If
 
-            If IsColumnNull("ValFgtsAc_CapRh") Then
-                SetColumnNull("ValFgtsAc_CapRh")
-            Else
+            If Not IsColumnNull("ValFgtsAc_CapRh") Then
                 objInfo.ValFgtsAc_CapRh = ValFgtsAc_CapRh
             End If
 
-            If IsColumnNull("TxConvencao_CapRh") Then
-                SetColumnNull("TxConvencao_CapRh")
-            Else
+            If Not IsColumnNull("TxConvencao_CapRh") Then
                 objInfo.TxConvencao_CapRh = TxConvencao_CapRh
             End If
 
-            If IsColumnNull("ValDecTercAc_CapRh") Then
-                SetColumnNull("ValDecTercAc_CapRh")
-            Else
+            If Not IsColumnNull("ValDecTercAc_CapRh") Then
                 objInfo.ValDecTercAc_CapRh = ValDecTercAc_CapRh
             End If
 
-            If IsColumnNull("ValSaldoDev_CapRh") Then
-                SetColumnNull("ValSaldoDev_CapRh")
-            Else
+            If Not IsColumnNull("ValSaldoDev_CapRh") Then
                 objInfo.ValSaldoDev_CapRh = ValSaldoDev_CapRh
             End If
 
-            If IsColumnNull("QtdeFerias_CapRh") Then
-                SetColumnNull("QtdeFerias_CapRh")
-            Else
+            If Not IsColumnNull("QtdeFerias_CapRh") Then
                 objInfo.QtdeFerias_CapRh = QtdeFerias_CapRh
             End If
 
-            If IsColumnNull("NumCracha_CapRh") Then
-                SetColumnNull("NumCracha_CapRh")
-            Else
+            If Not IsColumnNull("NumCracha_CapRh") Then
                 objInfo.NumCracha_CapRh = NumCracha_CapRh
             End If
 
-            If IsColumnNull("DataFerias_CapRh") Then
-                SetColumnNull("DataFerias_CapRh")
-            Else
+            If Not IsColumnNull("DataFerias_CapRh") Then
                 objInfo.DataFerias_CapRh = DataFerias_CapRh
             End If
 
-            If IsColumnNull("ValeRef_CapRh") Then
-                SetColumnNull("ValeRef_CapRh")
-            Else
+            If Not IsColumnNull("ValeRef_CapRh") Then
                 objInfo.ValeRef_CapRh = ValeRef_CapRh
             End If
 
-            If IsColumnNull("DataRetLic_CapRh") Then
-                SetColumnNull("DataRetLic_CapRh")
-            Else
+            If Not IsColumnNull("DataRetLic_CapRh") Then
                 objInfo.DataRetLic_CapRh = DataRetLic_CapRh
             End If
 
-            If IsColumnNull("SegVida_CapRh") Then
-                SetColumnNull("SegVida_CapRh")
-            Else
+            If Not IsColumnNull("SegVida_CapRh") Then
                 objInfo.SegVida_CapRh = SegVida_CapRh
             End If
 
-            If IsColumnNull("ValeTransp_CapRh") Then
-                SetColumnNull("ValeTransp_CapRh")
-            Else
+            If Not IsColumnNull("ValeTransp_CapRh") Then
                 objInfo.ValeTransp_CapRh = ValeTransp_CapRh
             End If
 
-            If IsColumnNull("LivroReg_CapRh") Then
-                SetColumnNull("LivroReg_CapRh")
-            Else
+            If Not IsColumnNull("LivroReg_CapRh") Then
                 objInfo.LivroReg_CapRh = LivroReg_CapRh
             End If
 
-            If IsColumnNull("FolhaReg_CapRh") Then
-                SetColumnNull("FolhaReg_CapRh")
-            Else
+            If Not IsColumnNull("FolhaReg_CapRh") Then
                 objInfo.FolhaReg_CapRh = FolhaReg_CapRh
             End If
 
-            If IsColumnNull("CartTrab_CapRh") Then
-                SetColumnNull("CartTrab_CapRh")
-            Else
+            If Not IsColumnNull("CartTrab_CapRh") Then
                 objInfo.CartTrab_CapRh = CartTrab_CapRh
             End If
 
-            If IsColumnNull("DataAfastCorr_CapRh") Then
-                SetColumnNull("DataAfastCorr_CapRh")
-            Else
+            If Not IsColumnNull("DataAfastCorr_CapRh") Then
                 objInfo.DataAfastCorr_CapRh = DataAfastCorr_CapRh
             End If
 
-            If IsColumnNull("DvSerieCt_CapRh") Then
-                SetColumnNull("DvSerieCt_CapRh")
-            Else
+            If Not IsColumnNull("DvSerieCt_CapRh") Then
                 objInfo.DvSerieCt_CapRh = DvSerieCt_CapRh
             End If
 
-            If IsColumnNull("NomeAbrev_CapRh") Then
-                SetColumnNull("NomeAbrev_CapRh")
-            Else
+            If Not IsColumnNull("NomeAbrev_CapRh") Then
                 objInfo.NomeAbrev_CapRh = NomeAbrev_CapRh
             End If
 
-            If IsColumnNull("MatInss_CapRh") Then
-                SetColumnNull("MatInss_CapRh")
-            Else
+            If Not IsColumnNull("MatInss_CapRh") Then
                 objInfo.MatInss_CapRh = MatInss_CapRh
             End If
 
-            If IsColumnNull("Substituicao_CapRh") Then
-                SetColumnNull("Substituicao_CapRh")
-            Else
+            If Not IsColumnNull("Substituicao_CapRh") Then
                 objInfo.Substituicao_CapRh = Substituicao_CapRh
             End If
 
-            If IsColumnNull("NumHor_CapRH") Then
-                SetColumnNull("NumHor_CapRH")
-            Else
+            If Not IsColumnNull("NumHor_CapRH") Then
                 objInfo.NumHor_CapRH = NumHor_CapRH
             End If
 
-            If IsColumnNull("Foto_CapRH") Then
-                SetColumnNull("Foto_CapRH")
-            Else
+            If Not IsColumnNull("Foto_CapRH") Then
                 objInfo.Foto_CapRH = Foto_CapRH
             End If
 
-            If IsColumnNull("AtInat_CapRH") Then
-                SetColumnNull("AtInat_CapRH")
-            Else
+            If Not IsColumnNull("AtInat_CapRH") Then
                 objInfo.AtInat_CapRH = AtInat_CapRH
             End If
             ' Funcionario_CapRH is copied without a null check, unlike the columns around it. If
             ' this column can be null, it needs the same IsColumnNull guard.
             objInfo.Funcionario_CapRH = Funcionario_CapRH
 
-            If IsColumnNull("DiasContratoExp_CapRH") Then
-                SetColumnNull("DiasContratoExp_CapRH")
-            Else
+            If Not IsColumnNull("DiasContratoExp_CapRH") Then
                 objInfo.DiasContratoExp_CapRH = DiasContratoExp_CapRH
             End If
 
-            If IsColumnNull("DiasContratoExpProrr_CapRH") Then
-                SetColumnNull("DiasContratoExpProrr_CapRH")
-            Else
+            If Not IsColumnNull("DiasContratoExpProrr_CapRH") Then
                 objInfo.DiasContratoExpProrr_CapRH = DiasContratoExpProrr_CapRH
             End If
             ' Estagiario_CapRH is read unguarded, so the code expects every row to carry a value
             ' for it.
             objInfo.Estagiario_CapRH = Estagiario_CapRH
 
-            If IsColumnNull("ContConfederativa_CapRh") Then
-                SetColumnNull("ContConfederativa_CapRh")
-            Else
+            If Not IsColumnNull("ContConfederativa_CapRh") Then
                 objInfo.ContConfederativa_CapRh = ContConfederativa_CapRh
             End If
 
-            If IsColumnNull("ContAssociativa_CapRh") Then
-                SetColumnNull("ContAssociativa_CapRh")
-            Else
+            If Not IsColumnNull("ContAssociativa_CapRh") Then
                 objInfo.ContAssociativa_CapRh = ContAssociativa_CapRh
             End If
 
-            If IsColumnNull("PorcAlimFGTSRes_CapRh") Then
-                SetColumnNull("PorcAlimFGTSRes_CapRh")
-            Else
+            If Not IsColumnNull("PorcAlimFGTSRes_CapRh") Then
                 objInfo.PorcAlimFGTSRes_CapRh = PorcAlimFGTSRes_CapRh
             End If
 
-            If IsColumnNull("TipoContrato_CapRh") Then
-                SetColumnNull("TipoContrato_CapRh")
-            Else
+            If Not IsColumnNull("TipoContrato_CapRh") Then
                 objInfo.TipoContrato_CapRh = TipoContrato_CapRh
             End If
 
-            If IsColumnNull("CodDep_CapRh") Then
-                SetColumnNull("CodDep_CapRh")
-            Else
+            If Not IsColumnNull("CodDep_CapRh") Then
                 objInfo.CodDep_CapRh = CodDep_CapRh
             End If
 
-            If IsColumnNull("CodMovRes_CapRH") Then
-                SetColumnNull("CodMovRes_CapRH")
-            Else
+            If Not IsColumnNull("CodMovRes_CapRH") Then
                 objInfo.CodMovRes_CapRH = CodMovRes_CapRH
             End If
 
-            If IsColumnNull("DataAlt_CapRh") Then
-                SetColumnNull("DataAlt_CapRh")
-            Else
+            If Not IsColumnNull("DataAlt_CapRh") Then
                 objInfo.DataAlt_CapRh = DataAlt_CapRh
             End If
 
-            If IsColumnNull("UsrAlt_CapRh") Then
-                SetColumnNull("UsrAlt_CapRh")
-            Else
+            If Not IsColumnNull("UsrAlt_CapRh") Then
                 objInfo.UsrAlt_CapRh = UsrAlt_CapRh
             End If
 
-            If IsColumnNull("EmpresaProc_CapRh") Then
-                SetColumnNull("EmpresaProc_CapRh")
-            Else
+            If Not IsColumnNull("EmpresaProc_CapRh") Then
                 objInfo.EmpresaProc_CapRh = EmpresaProc_CapRh
             End If
 
-            If IsColumnNull("ObraProc_CapRh") Then
-                SetColumnNull("ObraProc_CapRh")
-            Else
+            If Not IsColumnNull("ObraProc_CapRh") Then
                 objInfo.ObraProc_CapRh = ObraProc_CapRh
             End If
 
-            If IsColumnNull("TipoEmissao_CapRH") Then
-                SetColumnNull("TipoEmissao_CapRH")
-            Else
+            If Not IsColumnNull("TipoEmissao_CapRH") Then
                 objInfo.TipoEmissao_CapRH = TipoEmissao_CapRH
             End If
 
-            If IsColumnNull("DataEmissaoCT_CapRH") Then
-                SetColumnNull("DataEmissaoCT_CapRH")
-            Else
+            If Not IsColumnNull("DataEmissaoCT_CapRH") Then
                 objInfo.DataEmissaoCT_CapRH = DataEmissaoCT_CapRH
             End If
 
-            If IsColumnNull("OcorrenciaSefip_CapRH") Then
-                SetColumnNull("OcorrenciaSefip_CapRH")
-            Else
+            If Not IsColumnNull("OcorrenciaSefip_CapRH") Then
                 objInfo.OcorrenciaSefip_CapRH = OcorrenciaSefip_CapRH
             End If
 
-            If IsColumnNull("MotivoEstabilidade_CapRh") Then
-                SetColumnNull("MotivoEstabilidade_CapRh")
-            Else
+            If Not IsColumnNull("MotivoEstabilidade_CapRh") Then
                 objInfo.MotivoEstabilidade_CapRh = MotivoEstabilidade_CapRh
             End If
 
-            If IsColumnNull("DataTermEstab_CapRh") Then
-                SetColumnNull("DataTermEstab_CapRh")
-            Else
+            If Not IsColumnNull("DataTermEstab_CapRh") Then
                 objInfo.DataTermEstab_CapRh = DataTermEstab_CapRh
             End If
 
-            If IsColumnNull("NumEndBeneficio_CapRh") Then
-                SetColumnNull("NumEndBeneficio_CapRh")
-            Else
+            If Not IsColumnNull("NumEndBeneficio_CapRh") Then
                 objInfo.NumEndBeneficio_CapRh = NumEndBeneficio_CapRh
             End If
 
-            If IsColumnNull("MatriculaBeneficio_CapRh") Then
-                SetColumnNull("MatriculaBeneficio_CapRh")
-            Else
+            If Not IsColumnNull("MatriculaBeneficio_CapRh") Then
                 objInfo.MatriculaBeneficio_CapRh = MatriculaBeneficio_CapRh
             End If
 
-            If IsColumnNull("RegimeJornada_CapRh") Then
-                SetColumnNull("RegimeJornada_CapRh")
-            Else
+            If Not IsColumnNull("RegimeJornada_CapRh") Then
                 objInfo.RegimeJornada_CapRh = RegimeJornada_CapRh
             End If
 
-            If IsColumnNull("NumHorTr_CapRh") Then
-                SetColumnNull("NumHorTr_CapRh")
-            Else
+            If Not IsColumnNull("NumHorTr_CapRh") Then
                 objInfo.NumHorTr_CapRh = NumHorTr_CapRh
             End If
             ' FeriasColetivas_CapRh is copied without a null check, like Funcionario_CapRH and
             ' Estagiario_CapRH.
             objInfo.FeriasColetivas_CapRh = FeriasColetivas_CapRh
 
-            If IsColumnNull("EmpAdmissao_CapRH") Then
-                SetColumnNull("EmpAdmissao_CapRH")
-            Else
+            If Not IsColumnNull("EmpAdmissao_CapRH") Then
                 objInfo.EmpAdmissao_CapRH = EmpAdmissao_CapRH
             End If
 
-            If IsColumnNull("ObraAdmissao_CapRH") Then
-                SetColumnNull("ObraAdmissao_CapRH")
-            Else
+            If Not IsColumnNull("ObraAdmissao_CapRH") Then
                 objInfo.ObraAdmissao_CapRH = ObraAdmissao_CapRH
             End If
 
-            If IsColumnNull("BancoHora_CapRh") Then
-                SetColumnNull("BancoHora_CapRh")
-            Else
+            If Not IsColumnNull("BancoHora_CapRh") Then
                 objInfo.BancoHora_CapRh = BancoHora_CapRh
             End If
 

@@ -946,9 +946,7 @@ Public MustInherit Class _CargoCBO
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objInfo.Codigo_Cbo = Me.Codigo_Cbo
 			objInfo.Descricao_Cbo = Me.Descricao_Cbo
-			If Me.IsColumnNull("Anexos_Cbo") Then
-				Me.SetColumnNull("Anexos_Cbo")
-			Else
+			If Not Me.IsColumnNull("Anexos_Cbo") Then
 				objInfo.Anexos_Cbo = Me.Anexos_Cbo
 			End If
 		End If

@@ -912,31 +912,21 @@ Public MustInherit Class _CargoEmpresa
 			objCargoEmpresaInfo.CodCargo_CarEmp = Me.CodCargo_CarEmp
 			objCargoEmpresaInfo.CodEmp_CarEmp = Me.CodEmp_CarEmp
 			objCargoEmpresaInfo.DataInicio_CarEmp = Me.DataInicio_CarEmp
-			If IsColumnNull(_CargoEmpresa.ColumnNames.DataTermino_CarEmp) Then
-				Me.SetColumnNull(_CargoEmpresa.ColumnNames.DataTermino_CarEmp)
-			else
+			If Not IsColumnNull(_CargoEmpresa.ColumnNames.DataTermino_CarEmp) Then
 			   objCargoEmpresaInfo.DataTermino_CarEmp = Me.DataTermino_CarEmp
 			End If
 			objCargoEmpresaInfo.AtInat_CarEmp = Me.AtInat_CarEmp
-			If IsColumnNull(_CargoEmpresa.ColumnNames.Anexos_CarEmp) Then
-				Me.SetColumnNull(_CargoEmpresa.ColumnNames.Anexos_CarEmp)
-			else
+			If Not IsColumnNull(_CargoEmpresa.ColumnNames.Anexos_CarEmp) Then
 			   objCargoEmpresaInfo.Anexos_CarEmp = Me.Anexos_CarEmp
 			End If
 			objCargoEmpresaInfo.UsrAlt_CarEmp = Me.UsrAlt_CarEmp
-			If IsColumnNull(_CargoEmpresa.ColumnNames.DataAlt_CarEmp) Then
-				Me.SetColumnNull(_CargoEmpresa.ColumnNames.DataAlt_CarEmp)
-			else
+			If Not IsColumnNull(_CargoEmpresa.ColumnNames.DataAlt_CarEmp) Then
 			   objCargoEmpresaInfo.DataAlt_CarEmp = Me.DataAlt_CarEmp
 			End If
-			If IsColumnNull(_CargoEmpresa.ColumnNames.Descr_CarEmp) Then
-				Me.SetColumnNull(_CargoEmpresa.ColumnNames.Descr_CarEmp)
-			else
+			If Not IsColumnNull(_CargoEmpresa.ColumnNames.Descr_CarEmp) Then
 			   objCargoEmpresaInfo.Descr_CarEmp = Me.Descr_CarEmp
 			End If
-			If IsColumnNull(_CargoEmpresa.ColumnNames.CodCbo_CarEmp) Then
-				Me.SetColumnNull(_CargoEmpresa.ColumnNames.CodCbo_CarEmp)
-			else
+			If Not IsColumnNull(_CargoEmpresa.ColumnNames.CodCbo_CarEmp) Then
 			   objCargoEmpresaInfo.CodCbo_CarEmp = Me.CodCbo_CarEmp
 			End If
 		End If

@@ -1807,54 +1807,38 @@ Public MustInherit Class _Cargos
 
 				' Columns that are null are left unset on the returned object rather than
 				' copied.
-				If Me.IsColumnNull(ColumnNames.Descr_cad) Then
-					Me.SetColumnNull(ColumnNames.Descr_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Descr_cad) Then
 					objInfo.Descr_cad = Descr_cad
 				End If
 
-				If Me.IsColumnNull(ColumnNames.Anexos_cad) Then
-					Me.SetColumnNull(ColumnNames.Anexos_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Anexos_cad) Then
 					objInfo.Anexos_cad = Anexos_cad
 				End If
 
-				If Me.IsColumnNull(ColumnNames.Atributos_cad) Then
-					Me.SetColumnNull(ColumnNames.Atributos_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Atributos_cad) Then
 					objInfo.Atributos_cad = Atributos_cad
 				End If
 
-				If Me.IsColumnNull(ColumnNames.UsrCad_cad) Then
-					Me.SetColumnNull(ColumnNames.UsrCad_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.UsrCad_cad) Then
 					objInfo.UsrCad_cad = UsrCad_cad
 				End If
 
-				If Me.IsColumnNull(ColumnNames.DataCad_cad) Then
-					Me.SetColumnNull(ColumnNames.DataCad_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.DataCad_cad) Then
 					objInfo.DataCad_cad = DataCad_cad
 				End If
 
-				If Me.IsColumnNull(ColumnNames.UsrAlt_cad) Then
-					Me.SetColumnNull(ColumnNames.UsrAlt_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.UsrAlt_cad) Then
 					objInfo.UsrAlt_cad = UsrAlt_cad
 				End If
 
-				If Me.IsColumnNull(ColumnNames.DataAlt_cad) Then
-					Me.SetColumnNull(ColumnNames.DataAlt_cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.DataAlt_cad) Then
 					objInfo.DataAlt_cad = DataAlt_cad
 				End If
 
 				' AtInat_Cad is copied without a null check, unlike the other non-key columns.
 				objInfo.AtInat_Cad = AtInat_Cad
 
-				If Me.IsColumnNull(ColumnNames.CodCbo_Cad) Then
-					Me.SetColumnNull(ColumnNames.CodCbo_Cad)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.CodCbo_Cad) Then
 					objInfo.CodCbo_Cad = CodCbo_Cad
 				End If
 

@@ -1046,9 +1046,7 @@ Public Overloads Sub AddNew(ByVal objCatTrabalhoInfo As CatTrabalhoInfo)
         Dim novoCatTrabalhoInfo As New CatTrabalhoInfo
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             novoCatTrabalhoInfo.Codigo_Ctrab = Me.Codigo_Ctrab 		
-		        If Me.IsColumnNull(ColumnNames.Descricao_Ctrab) Then
-				        SetColumnNull(ColumnNames.Descricao_Ctrab)
-			        Else
+		        If Not Me.IsColumnNull(ColumnNames.Descricao_Ctrab) Then
 				        novoCatTrabalhoInfo.Descricao_Ctrab = Me.Descricao_Ctrab		
 			        End If
 			        novoCatTrabalhoInfo.UsrAlt_Ctrab = Me.UsrAlt_Ctrab		

@@ -495,9 +495,7 @@ Public Function GetInfoData() As CatViabComposicaoInfo
 		catViabComposicaoInfo.CodCatComp_cvcomp = Me.CodCatComp_cvcomp		
 		catViabComposicaoInfo.CodCatViab_cvcomp = Me.CodCatViab_cvcomp		
 		' A null Porc_cvcomp leaves the info's field unset.
-		If MyBase.IsColumnNull(ColumnNames.Porc_cvcomp) Then		
-			MyBase.SetColumnNull(ColumnNames.Porc_cvcomp)
-		Else
+		If Not MyBase.IsColumnNull(ColumnNames.Porc_cvcomp) Then
 			catViabComposicaoInfo.Porc_cvcomp = Me.Porc_cvcomp		
 		End If
 

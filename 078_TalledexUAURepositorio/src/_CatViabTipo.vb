@@ -961,9 +961,7 @@ Public MustInherit Class _CatViabTipo
             info.CodCatViab_cvt = Me.CodCatViab_cvt
             info.CatTipoMov_cvt = Me.CatTipoMov_cvt
 
-            If Me.IsColumnNull(ColumnNames.Porc_cvt) Then
-                Me.SetColumnNull(ColumnNames.Porc_cvt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Porc_cvt) Then
                 info.Porc_cvt = Me.Porc_cvt
             End If
 

@@ -907,27 +907,19 @@ Public MustInherit Class _CategSet
             objCategSetInfo.Emp_CatSet = Me.Emp_CatSet
             objCategSetInfo.CalcViab_CatSet = Me.CalcViab_CatSet
             objCategSetInfo.Porc_CatSet = Me.Porc_CatSet
-            If Me.IsColumnNull(ColumnNames.Anexos_CatSet) Then
-                Me.SetColumnNull(ColumnNames.Anexos_CatSet)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_CatSet) Then
                 objCategSetInfo.Anexos_CatSet = Me.Anexos_CatSet
             End If
             objCategSetInfo.UsrAlt_CatSet = Me.UsrAlt_CatSet
             objCategSetInfo.DtAlt_CatSet = Me.DtAlt_CatSet
             objCategSetInfo.CalcPerm_CatSet = Me.CalcPerm_CatSet
-            If Me.IsColumnNull(ColumnNames.Custo_CatSet) Then
-                Me.SetColumnNull(ColumnNames.Custo_CatSet)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Custo_CatSet) Then
                 objCategSetInfo.Custo_CatSet = Me.Custo_CatSet
             End If
-            If Me.IsColumnNull(ColumnNames.Tipo_CatSet) Then
-                Me.SetColumnNull(ColumnNames.Tipo_CatSet)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_CatSet) Then
                 objCategSetInfo.Tipo_CatSet = Me.Tipo_CatSet
             End If
-            If Me.IsColumnNull(ColumnNames.DistrProporcional_CatSet) Then
-                Me.SetColumnNull(ColumnNames.DistrProporcional_CatSet)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DistrProporcional_CatSet) Then
                 objCategSetInfo.DistrProporcional_CatSet = Me.DistrProporcional_CatSet
             End If
             objCategSetInfo.VGV_CatSet = Me.VGV_CatSet

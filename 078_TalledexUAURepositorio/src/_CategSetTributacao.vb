@@ -1962,9 +1962,7 @@ Public MustInherit Class _CategSetTributacao
             objCategSetTributacaoInfo.EmpSet_catImp = Me.EmpSet_catImp
             ' When NumCatSet_catImp is null, the Integer property is not read and the Info field
             ' is left unassigned.
-            If MyBase.IsColumnNull(ColumnNames.NumCatSet_catImp) Then
-                MyBase.SetColumnNull(ColumnNames.NumCatSet_catImp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumCatSet_catImp) Then
                 objCategSetTributacaoInfo.NumCatSet_catImp = Me.NumCatSet_catImp
             End If
             objCategSetTributacaoInfo.AliqImposto_catImp = Me.AliqImposto_catImp

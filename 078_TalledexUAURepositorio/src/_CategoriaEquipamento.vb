@@ -521,14 +521,10 @@ Public MustInherit Class _CategoriaEquipamento
 						AndAlso (Me.DefaultView.BOF = False)) Then
 			infoCategoriaEquipamentoInfo.Codigo_CatEqu = Me.Codigo_CatEqu
 			infoCategoriaEquipamentoInfo.DescCategoria_CatEqu = Me.DescCategoria_CatEqu
-			If Me.IsColumnNull("DataAlt_CatEqu") Then
-				Me.SetColumnNull("DataAlt_CatEqu")
-			Else
+			If Not Me.IsColumnNull("DataAlt_CatEqu") Then
 				infoCategoriaEquipamentoInfo.DataAlt_CatEqu = Me.DataAlt_CatEqu
 			End If
-			If Me.IsColumnNull("UsrAlt_CatEqu") Then
-				Me.SetColumnNull("UsrAlt_CatEqu")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_CatEqu") Then
 				infoCategoriaEquipamentoInfo.UsrAlt_CatEqu = Me.UsrAlt_CatEqu
 			End If
 		End If		

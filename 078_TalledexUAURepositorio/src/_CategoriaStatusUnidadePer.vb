@@ -1148,9 +1148,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
             objCategoriaStatusUnidadePerInfo.Num_csup = Num_csup
             objCategoriaStatusUnidadePerInfo.Desc_csup = Desc_csup
             ' A null StatusVendidoUnid_csup is left unset on the info object.
-            If IsColumnNull("StatusVendidoUnid_csup") Then
-                SetColumnNull("StatusVendidoUnid_csup")
-            Else
+            If Not IsColumnNull("StatusVendidoUnid_csup") Then
                 objCategoriaStatusUnidadePerInfo.StatusVendidoUnid_csup = StatusVendidoUnid_csup
             End If
             objCategoriaStatusUnidadePerInfo.AtInat_csup = AtInat_csup

@@ -1539,39 +1539,27 @@ Public Class ColumnNames
             objCategoriasDeComentarioInfo.Desc_cger = Me.Desc_cger
             ' When a nullable column is null in the current row, the matching field of the
             ' returned info is left unassigned instead of receiving the typed default.
-            If (MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().Anexos_Cger)) Then
-                MyBase.SetColumnNull(objCategoriasDeComentarioInfo.ColumnNames().Anexos_Cger)
-            Else
+            If Not MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().Anexos_Cger) Then
                 objCategoriasDeComentarioInfo.Anexos_Cger = Me.Anexos_Cger
             End If
 
-            If (MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().CodCategPai_cger)) Then
-                MyBase.SetColumnNull(objCategoriasDeComentarioInfo.ColumnNames().CodCategPai_cger)
-            Else
+            If Not MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().CodCategPai_cger) Then
                 objCategoriasDeComentarioInfo.CodCategPai_cger = Me.CodCategPai_cger
             End If
 
-            If (MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().UsrCad_cger)) Then
-                MyBase.SetColumnNull(objCategoriasDeComentarioInfo.ColumnNames().UsrCad_cger)
-            Else
+            If Not MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().UsrCad_cger) Then
                 objCategoriasDeComentarioInfo.UsrCad_cger = Me.UsrCad_cger
             End If
 
-            If (MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().DataCad_cger)) Then
-                MyBase.SetColumnNull(objCategoriasDeComentarioInfo.ColumnNames().DataCad_cger)
-            Else
+            If Not MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().DataCad_cger) Then
                 objCategoriasDeComentarioInfo.DataCad_cger = Me.DataCad_cger
             End If
 
-            If (MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().AtInat_cger)) Then
-                MyBase.SetColumnNull(objCategoriasDeComentarioInfo.ColumnNames().AtInat_cger)
-            Else
+            If Not MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().AtInat_cger) Then
                 objCategoriasDeComentarioInfo.AtInat_cger = Me.AtInat_cger
             End If
 
-            If (MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().NumVcwf_CGer)) Then
-                MyBase.SetColumnNull(objCategoriasDeComentarioInfo.ColumnNames().NumVcwf_CGer)
-            Else
+            If Not MyBase.IsColumnNull(objCategoriasDeComentarioInfo.ColumnNames().NumVcwf_CGer) Then
                 objCategoriasDeComentarioInfo.NumVcwf_CGer = Me.NumVcwf_CGer
             End If
 

@@ -708,15 +708,11 @@ Public MustInherit Class _CategoriasDeComposicao
 			objCategoriasDeComposicaoInfo.Codigo_cger = Me.Codigo_cger
 			objCategoriasDeComposicaoInfo.Desc_cger = Me.Desc_cger
 
-			If Me.IsColumnNull(ColumnNames.Anexos_Cger) Then
-				Me.SetColumnNull(ColumnNames.Anexos_Cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_Cger) Then
 				objCategoriasDeComposicaoInfo.Anexos_Cger = Me.Anexos_Cger
 			End If
 
-			If Me.IsColumnNull(ColumnNames.AtInat_cger) Then
-				Me.SetColumnNull(ColumnNames.AtInat_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.AtInat_cger) Then
 				objCategoriasDeComposicaoInfo.AtInat_cger = Me.AtInat_cger
 			End If
 

@@ -804,15 +804,11 @@ Public MustInherit Class _CategoriasDeInsumo
 		        
    							
 	         ' When the column is NULL, the info object's field is not assigned.
-	         If MyBase.IsColumnNull(CategoriasDeInsumo.ColumnNames.Anexos_Cger) Then
-	         MyBase.SetColumnNull(CategoriasDeInsumo.ColumnNames.Anexos_Cger)
-	         Else
+	         If Not MyBase.IsColumnNull(CategoriasDeInsumo.ColumnNames.Anexos_Cger) Then
 			 objCategoriasDeInsumoInfo.Anexos_Cger = Anexos_Cger
 			 End If
    										
-	         If MyBase.IsColumnNull(CategoriasDeInsumo.ColumnNames.AtInat_cger) Then
-	         MyBase.SetColumnNull(CategoriasDeInsumo.ColumnNames.AtInat_cger)
-	         Else
+	         If Not MyBase.IsColumnNull(CategoriasDeInsumo.ColumnNames.AtInat_cger) Then
 			 objCategoriasDeInsumoInfo.AtInat_cger = AtInat_cger
 			 End If
   					    	

@@ -929,9 +929,7 @@ Public MustInherit Class _CategoriasDeMovFin
             Info.AtInat_cmf = AtInat_cmf
             ' When Anexos_cmf is NULL, Info.Anexos_cmf is left unset, so the Info keeps its
             ' own default for that column.
-            If IsColumnNull("Anexos_cmf") Then
-                SetColumnNull("Anexos_cmf")
-            Else
+            If Not IsColumnNull("Anexos_cmf") Then
                 Info.Anexos_cmf = Anexos_cmf
             End If
         End If

@@ -1176,34 +1176,22 @@ Public MustInherit Class _CategoriasDeNConf
 	
 			' For null columns the Info field is not assigned, so the caller sees the Info's
 			' default rather than a value read from the row.
-			If Me.IsColumnNull(ColumnNames.Anexos_cger) Then
-				Me.SetColumnNull(ColumnNames.Anexos_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_cger) Then
 				objCategoriasDeNConfInfo.Anexos_cger = Me.Anexos_cger
 			End If
-			If Me.IsColumnNull(ColumnNames.CodCategPai_cger) Then
-				Me.SetColumnNull(ColumnNames.CodCategPai_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodCategPai_cger) Then
 				objCategoriasDeNConfInfo.CodCategPai_cger = Me.CodCategPai_cger
 			End If
-			If Me.IsColumnNull(ColumnNames.UsrCad_cger) Then
-				Me.SetColumnNull(ColumnNames.UsrCad_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrCad_cger) Then
 				objCategoriasDeNConfInfo.UsrCad_cger = Me.UsrCad_cger
 			End If
-			If Me.IsColumnNull(ColumnNames.DataCad_cger) Then
-				Me.SetColumnNull(ColumnNames.DataCad_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataCad_cger) Then
 				objCategoriasDeNConfInfo.DataCad_cger = Me.DataCad_cger
 			End If
-			If Me.IsColumnNull(ColumnNames.AtInat_cger) Then
-				Me.SetColumnNull(ColumnNames.AtInat_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.AtInat_cger) Then
 				objCategoriasDeNConfInfo.AtInat_cger = Me.AtInat_cger
 			End If
-			If Me.IsColumnNull(ColumnNames.NumVcwf_cger) Then
-				Me.SetColumnNull(ColumnNames.NumVcwf_cger)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumVcwf_cger) Then
 				objCategoriasDeNConfInfo.NumVcwf_cger = Me.NumVcwf_cger
 			End If
 					

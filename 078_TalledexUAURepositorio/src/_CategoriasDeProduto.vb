@@ -1030,21 +1030,13 @@ Public MustInherit Class _CategoriasDeProduto
 			
 		' Null columns are left unset on the returned object, so its own IsColumnNull can tell
 		' them apart from 0.
-		If MyBase.IsColumnNull("Anexos_Cger") Then
-
-				MyBase.SetColumnNull("Anexos_Cger")
-
-		Else
+		If Not MyBase.IsColumnNull("Anexos_Cger") Then
 
 			objCategoriasDeProdutoInfo.Anexos_Cger = Anexos_Cger
 
 		End If
 				
-		If MyBase.IsColumnNull("AtInat_cger") Then
-
-				MyBase.SetColumnNull("AtInat_cger")
-
-		Else
+		If Not MyBase.IsColumnNull("AtInat_cger") Then
 
 			objCategoriasDeProdutoInfo.AtInat_cger = AtInat_cger
 

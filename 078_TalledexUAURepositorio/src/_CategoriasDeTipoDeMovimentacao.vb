@@ -508,9 +508,7 @@ Public MustInherit Class _CategoriasDeTipoDeMovimentacao
 	            .Codigo_cger = Me.Codigo_cger
 	            .Desc_cger = Me.Desc_cger
 
-	            If Me.IsColumnNull("Anexos_Cger") Then
-	                SetColumnNull("Anexos_Cger")
-                Else
+	            If Not Me.IsColumnNull("Anexos_Cger") Then
 	                .Anexos_Cger = Me.Anexos_Cger
 	            End If
 

@@ -2125,34 +2125,22 @@ Public MustInherit Class _CategoriasViabilidade
 
             ' A null optional column leaves the matching member of the info object unassigned.
             ' Only non-null values are copied across.
-            If Me.IsColumnNull("Porc_cviab") Then
-                Me.SetColumnNull("Porc_cviab")
-            Else
+            If Not Me.IsColumnNull("Porc_cviab") Then
                 objCategoriasViabilidadeInfo.Porc_cviab = Me.Porc_cviab
             End If
-            If Me.IsColumnNull("UsrCad_cviab") Then
-                Me.SetColumnNull("UsrCad_cviab")
-            Else
+            If Not Me.IsColumnNull("UsrCad_cviab") Then
                 objCategoriasViabilidadeInfo.UsrCad_cviab = Me.UsrCad_cviab
             End If
-            If Me.IsColumnNull("DataCad_cviab") Then
-                Me.SetColumnNull("DataCad_cviab")
-            Else
+            If Not Me.IsColumnNull("DataCad_cviab") Then
                 objCategoriasViabilidadeInfo.DataCad_cviab = Me.DataCad_cviab
             End If
-            If Me.IsColumnNull("UsrAlt_cviab") Then
-                Me.SetColumnNull("UsrAlt_cviab")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_cviab") Then
                 objCategoriasViabilidadeInfo.UsrAlt_cviab = Me.UsrAlt_cviab
             End If
-            If Me.IsColumnNull("DataAlt_cviab") Then
-                Me.SetColumnNull("DataAlt_cviab")
-            Else
+            If Not Me.IsColumnNull("DataAlt_cviab") Then
                 objCategoriasViabilidadeInfo.DataAlt_cviab = Me.DataAlt_cviab
             End If
-            If Me.IsColumnNull("Anexos_cviab") Then
-                Me.SetColumnNull("Anexos_cviab")
-            Else
+            If Not Me.IsColumnNull("Anexos_cviab") Then
                 objCategoriasViabilidadeInfo.Anexos_cviab = Me.Anexos_cviab
             End If
 

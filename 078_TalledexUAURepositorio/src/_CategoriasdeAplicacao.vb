@@ -945,9 +945,7 @@ Public MustInherit Class _CategoriasdeAplicacao
 		If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
 			objInfoData.CodCategAplic_capl = Me.CodCategAplic_capl
 			objInfoData.Descr_capl = Me.Descr_capl
-			If MyBase.IsColumnNull("Anexos_capl") Then
-				MyBase.SetColumnNull("Anexos_capl")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_capl") Then
 				objInfoData.Anexos_capl = Me.Anexos_capl
 			End If
 		End If

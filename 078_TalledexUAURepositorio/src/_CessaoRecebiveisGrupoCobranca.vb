@@ -1421,9 +1421,7 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobranca
         res.Ativo_crgc = Ativo_crgc
         ' With a NULL attachment count, res.Anexos_crgc is left unassigned instead of being
         ' read as a byte.
-        If MyBase.IsColumnNull(_CessaoRecebiveisGrupoCobranca.ColumnNames.Anexos_crgc) Then
-            MyBase.SetColumnNull(_CessaoRecebiveisGrupoCobranca.ColumnNames.Anexos_crgc)
-        Else
+        If Not MyBase.IsColumnNull(_CessaoRecebiveisGrupoCobranca.ColumnNames.Anexos_crgc) Then
             res.Anexos_crgc = Anexos_crgc
         End If
     End If

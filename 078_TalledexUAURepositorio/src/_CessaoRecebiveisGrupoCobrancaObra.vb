@@ -899,36 +899,27 @@ Public MustInherit Class _CessaoRecebiveisGrupoCobrancaObra
             objCessaoRecebiveisGrupoCobrancaObraDatabase.Obra_crgco = Me.Obra_crgco
             REM Fim de Declaracoes de Campos - TIPO D
             REM Inicio de Declaracoes de Campos - TIPO C
-            If Me.IsColumnNull("NumPcbPix_crgco") Then
-                ' On this branch the info field is not assigned and keeps its default. A NULL
-                ' integer column therefore reads as the Integer default in the returned
-                ' object.
-                Me.SetColumnNull("NumPcbPix_crgco")
-            Else
+            ' For a null column the info field is not assigned and keeps its default. A NULL
+            ' integer column therefore reads as the Integer default in the returned object.
+            If Not Me.IsColumnNull("NumPcbPix_crgco") Then
                 REM Inicio de Declaracoes de Campos - TIPO D
                 objCessaoRecebiveisGrupoCobrancaObraDatabase.NumPcbPix_crgco = Me.NumPcbPix_crgco
                 REM Fim de Declaracoes de Campos - TIPO D
             End If
             REM Inicio de Declaracoes de Campos - TIPO C
-            If Me.IsColumnNull("NumPcbAvulso_crgco") Then
-                Me.SetColumnNull("NumPcbAvulso_crgco")
-            Else
+            If Not Me.IsColumnNull("NumPcbAvulso_crgco") Then
                 REM Inicio de Declaracoes de Campos - TIPO D
                 objCessaoRecebiveisGrupoCobrancaObraDatabase.NumPcbAvulso_crgco = Me.NumPcbAvulso_crgco
                 REM Fim de Declaracoes de Campos - TIPO D
             End If
             REM Inicio de Declaracoes de Campos - TIPO C
-            If Me.IsColumnNull("NumPcbRemessa_crgco") Then
-                Me.SetColumnNull("NumPcbRemessa_crgco")
-            Else
+            If Not Me.IsColumnNull("NumPcbRemessa_crgco") Then
                 REM Inicio de Declaracoes de Campos - TIPO D
                 objCessaoRecebiveisGrupoCobrancaObraDatabase.NumPcbRemessa_crgco = Me.NumPcbRemessa_crgco
                 REM Fim de Declaracoes de Campos - TIPO D
             End If
             REM Inicio de Declaracoes de Campos - TIPO C
-            If Me.IsColumnNull("NumTerminal_crgco") Then
-                Me.SetColumnNull("NumTerminal_crgco")
-            Else
+            If Not Me.IsColumnNull("NumTerminal_crgco") Then
                 REM Inicio de Declaracoes de Campos - TIPO D
                 objCessaoRecebiveisGrupoCobrancaObraDatabase.NumTerminal_crgco = Me.NumTerminal_crgco
                 REM Fim de Declaracoes de Campos - TIPO D

@@ -1214,65 +1214,42 @@ Public MustInherit Class _CheqEmissao
 			objCheqEmissaoInfo.Valor_Chq = Valor_Chq 'Metodo Generico
 			objCheqEmissaoInfo.Conta_Chq = Conta_Chq 'Metodo Generico
 			' For a null column the info field is left unassigned and keeps the value a new
-			' CheqEmissaoInfo starts with. The SetColumnNull call acts on this entity's own
-			' column, which the test just found null already.
-			If Me.IsColumnNull("Data_Chq") Then
-				Me.SetColumnNull("Data_Chq")
-			Else
+			' CheqEmissaoInfo starts with.
+			If Not Me.IsColumnNull("Data_Chq") Then
 				objCheqEmissaoInfo.Data_Chq = Data_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("Nominal_Chq") Then
-				Me.SetColumnNull("Nominal_Chq")
-			Else
+			If Not Me.IsColumnNull("Nominal_Chq") Then
 				objCheqEmissaoInfo.Nominal_Chq = Nominal_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("Tipo_Chq") Then
-				Me.SetColumnNull("Tipo_Chq")
-			Else
+			If Not Me.IsColumnNull("Tipo_Chq") Then
 				objCheqEmissaoInfo.Tipo_Chq = Tipo_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("Obra_Chq") Then
-				Me.SetColumnNull("Obra_Chq")
-			Else
+			If Not Me.IsColumnNull("Obra_Chq") Then
 				objCheqEmissaoInfo.Obra_Chq = Obra_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("NumProc_Chq") Then
-				Me.SetColumnNull("NumProc_Chq")
-			Else
+			If Not Me.IsColumnNull("NumProc_Chq") Then
 				objCheqEmissaoInfo.NumProc_Chq = NumProc_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("NumParc_Chq") Then
-				Me.SetColumnNull("NumParc_Chq")
-			Else
+			If Not Me.IsColumnNull("NumParc_Chq") Then
 				objCheqEmissaoInfo.NumParc_Chq = NumParc_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("QuantProc_Chq") Then
-				Me.SetColumnNull("QuantProc_Chq")
-			Else
+			If Not Me.IsColumnNull("QuantProc_Chq") Then
 				objCheqEmissaoInfo.QuantProc_Chq = QuantProc_Chq 'Metodo Generico
 			End If
 			' Status_Chq and Pago_Chq are read without a null check, unlike the nullable
 			' columns around them.
 			objCheqEmissaoInfo.Status_Chq = Status_Chq 'Metodo Generico
 			objCheqEmissaoInfo.Pago_Chq = Pago_Chq 'Metodo Generico
-			If Me.IsColumnNull("DataComp_Chq") Then
-				Me.SetColumnNull("DataComp_Chq")
-			Else
+			If Not Me.IsColumnNull("DataComp_Chq") Then
 				objCheqEmissaoInfo.DataComp_Chq = DataComp_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("ValorComp_Chq") Then
-				Me.SetColumnNull("ValorComp_Chq")
-			Else
+			If Not Me.IsColumnNull("ValorComp_Chq") Then
 				objCheqEmissaoInfo.ValorComp_Chq = ValorComp_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("CodForn_Chq") Then
-				Me.SetColumnNull("CodForn_Chq")
-			Else
+			If Not Me.IsColumnNull("CodForn_Chq") Then
 				objCheqEmissaoInfo.CodForn_Chq = CodForn_Chq 'Metodo Generico
 			End If
-			If Me.IsColumnNull("Anexos_chq") Then
-				Me.SetColumnNull("Anexos_chq")
-			Else
+			If Not Me.IsColumnNull("Anexos_chq") Then
 				objCheqEmissaoInfo.Anexos_chq = Anexos_chq 'Metodo Generico
 			End If
 

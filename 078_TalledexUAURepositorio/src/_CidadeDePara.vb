@@ -1244,9 +1244,7 @@ Public MustInherit Class _CidadeDePara
             objCidadeDeParaInfo.UsrAlt_Ciddp = UsrAlt_Ciddp
             ' A null DataAlt leaves the info's DataAlt unset instead of reading the DateTime
             ' property.
-            If MyBase.IsColumnNull(ColumnNames.DataAlt_Ciddp) Then
-                MyBase.SetColumnNull(ColumnNames.DataAlt_Ciddp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataAlt_Ciddp) Then
                 objCidadeDeParaInfo.DataAlt_Ciddp = DataAlt_Ciddp
             End If
             objCidadeDeParaInfo.Tipo_Ciddp = Tipo_Ciddp

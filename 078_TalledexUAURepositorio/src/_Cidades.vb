@@ -1981,67 +1981,46 @@ End Function
                 If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 					entity.Num_cid = Num_cid 
 
-			' A null column is left unset on the returned object. SetColumnNull here acts on this
-			' entity's own row, not on the object being returned.
-			If IsColumnNull("Desc_cid") then
-				Me.SetColumnNull("Desc_cid")
-			Else
+			' A null column is left unset on the returned object.
+			If Not IsColumnNull("Desc_cid") Then
 					entity.Desc_cid = Desc_cid 	
 			End If
 			
-			If IsColumnNull("DescUF_cid") then
-				Me.SetColumnNull("DescUF_cid")
-			Else
+			If Not IsColumnNull("DescUF_cid") Then
 					entity.DescUF_cid = DescUF_cid 	
 			End If
 			
-			If IsColumnNull("CodIBGE_cid") then
-				Me.SetColumnNull("CodIBGE_cid")
-			Else
+			If Not IsColumnNull("CodIBGE_cid") Then
 					entity.CodIBGE_cid = CodIBGE_cid 	
 			End If
 			
-			If IsColumnNull("UsrCad_cid") then
-				Me.SetColumnNull("UsrCad_cid")
-			Else
+			If Not IsColumnNull("UsrCad_cid") Then
 					entity.UsrCad_cid = UsrCad_cid 	
 			End If
 			
-			If IsColumnNull("DataCad_cid") then
-				Me.SetColumnNull("DataCad_cid")
-			Else
+			If Not IsColumnNull("DataCad_cid") Then
 					entity.DataCad_cid = DataCad_cid 	
 			End If
 			
-			If IsColumnNull("CodNacao_cid") then
-				Me.SetColumnNull("CodNacao_cid")
-			Else
+			If Not IsColumnNull("CodNacao_cid") Then
 					entity.CodNacao_cid = CodNacao_cid 	
 			End If
 			
-			If IsColumnNull("CodDIMOB_Cid") then
-				Me.SetColumnNull("CodDIMOB_Cid")
-			Else
+			If Not IsColumnNull("CodDIMOB_Cid") Then
 					entity.CodDIMOB_Cid = CodDIMOB_Cid 	
 			End If
 			
-			If IsColumnNull("CodMunicipio_cid") then
-				Me.SetColumnNull("CodMunicipio_cid")
-			Else
+			If Not IsColumnNull("CodMunicipio_cid") Then
 					entity.CodMunicipio_cid = CodMunicipio_cid 	
 			End If
 					' AtInat_cid and AmbienteEmissaoNFSe_cid are copied without a null check.
 					entity.AtInat_cid = AtInat_cid 
 			
-			If IsColumnNull("CodSIAF_cid") then
-				Me.SetColumnNull("CodSIAF_cid")
-			Else
+			If Not IsColumnNull("CodSIAF_cid") Then
 					entity.CodSIAF_cid = CodSIAF_cid 	
 			End If
 			
-			If IsColumnNull("CodigoDNE_cid") then
-				Me.SetColumnNull("CodigoDNE_cid")
-			Else
+			If Not IsColumnNull("CodigoDNE_cid") Then
 					entity.CodigoDNE_cid = CodigoDNE_cid 	
 			End If
 					entity.AmbienteEmissaoNFSe_cid = AmbienteEmissaoNFSe_cid 

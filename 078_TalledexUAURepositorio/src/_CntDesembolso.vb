@@ -620,9 +620,7 @@ Public MustInherit Class _CntDesembolso
             objCntDesembolsoInfo.Mes_cd = Me.Mes_cd
             objCntDesembolsoInfo.Valor_cd = Me.Valor_cd
             ' When Anexos_cd is null, the returned object's Anexos_cd is left unassigned.
-            If Me.IsColumnNull(ColumnNames.Anexos_cd) Then
-                Me.SetColumnNull(ColumnNames.Anexos_cd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_cd) Then
                 objCntDesembolsoInfo.Anexos_cd = Me.Anexos_cd
             End If
         End If

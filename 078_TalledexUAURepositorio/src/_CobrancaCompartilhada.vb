@@ -1995,40 +1995,28 @@ Public MustInherit Class _CobrancaCompartilhada
             objCobrancaCompartilhadaInfo.Num_ccp = Me.Num_ccp
             ' A NULL column is not copied, so the info keeps its own initial value for that
             ' field.
-            If MyBase.IsColumnNull(ColumnNames.CodPesPcb_ccp) Then
-                MyBase.SetColumnNull(ColumnNames.CodPesPcb_ccp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodPesPcb_ccp) Then
                 objCobrancaCompartilhadaInfo.CodPesPcb_ccp = Me.CodPesPcb_ccp
             End If
             objCobrancaCompartilhadaInfo.AgenciaPcb_ccp = Me.AgenciaPcb_ccp
             objCobrancaCompartilhadaInfo.ContaPcb_ccp = Me.ContaPcb_ccp
-            If MyBase.IsColumnNull(ColumnNames.PorcComp_ccp) Then
-                MyBase.SetColumnNull(ColumnNames.PorcComp_ccp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.PorcComp_ccp) Then
                 objCobrancaCompartilhadaInfo.PorcComp_ccp = Me.PorcComp_ccp
             End If
             objCobrancaCompartilhadaInfo.DataCad_ccp = Me.DataCad_ccp
             objCobrancaCompartilhadaInfo.UsrCad_ccp = Me.UsrCad_ccp
             objCobrancaCompartilhadaInfo.NumCbc_ccp = Me.NumCbc_ccp
             objCobrancaCompartilhadaInfo.BancoPcb_ccp = Me.BancoPcb_ccp
-            If MyBase.IsColumnNull(ColumnNames.EmpresaBanco_ccp) Then
-                MyBase.SetColumnNull(ColumnNames.EmpresaBanco_ccp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.EmpresaBanco_ccp) Then
                 objCobrancaCompartilhadaInfo.EmpresaBanco_ccp = Me.EmpresaBanco_ccp
             End If
-            If MyBase.IsColumnNull(ColumnNames.CapCredito_ccp) Then
-                MyBase.SetColumnNull(ColumnNames.CapCredito_ccp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CapCredito_ccp) Then
                 objCobrancaCompartilhadaInfo.CapCredito_ccp = Me.CapCredito_ccp
             End If
-            If MyBase.IsColumnNull(ColumnNames.ObraCredito_ccp) Then
-                MyBase.SetColumnNull(ColumnNames.ObraCredito_ccp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ObraCredito_ccp) Then
                 objCobrancaCompartilhadaInfo.ObraCredito_ccp = Me.ObraCredito_ccp
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodReceptor_ccp) Then
-                MyBase.SetColumnNull(ColumnNames.CodReceptor_ccp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodReceptor_ccp) Then
                 objCobrancaCompartilhadaInfo.CodReceptor_ccp = Me.CodReceptor_ccp
             End If
         End If

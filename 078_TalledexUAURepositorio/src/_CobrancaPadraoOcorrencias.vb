@@ -995,9 +995,7 @@ Private fields As MyFields = New MyFields()
             objCobrancaPadraoOcorrenciasInfo.CodigoOcorrencia_cpo = Me.CodigoOcorrencia_cpo
             objCobrancaPadraoOcorrenciasInfo.Tipo_cpo = Me.Tipo_cpo
             ' A null description leaves the info object's description unset.
-            If MyBase.IsColumnNull(ColumnNames.Descricao_cpo) Then
-                MyBase.SetColumnNull(ColumnNames.Descricao_cpo)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Descricao_cpo) Then
                 objCobrancaPadraoOcorrenciasInfo.Descricao_cpo = Me.Descricao_cpo
             End If
 

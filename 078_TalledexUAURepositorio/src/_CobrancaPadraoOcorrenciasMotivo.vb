@@ -545,9 +545,7 @@ Public MustInherit Class _CobrancaPadraoOcorrenciasMotivo
 			dataInfo.CodigoOcorrencia_cpom = CodigoOcorrencia_cpom
 			dataInfo.Tipo_cpom = Tipo_cpom
 			dataInfo.CodigoMotivo_cpom = CodigoMotivo_cpom
-			If MyBase.IsColumnNull("Descricao_cpom") Then
-				MyBase.SetColumnNull("Descricao_cpom")		  
-			Else
+			If Not MyBase.IsColumnNull("Descricao_cpom") Then
 				dataInfo.Descricao_cpom = Descricao_cpom
 			End If
 

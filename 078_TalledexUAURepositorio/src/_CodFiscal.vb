@@ -672,9 +672,7 @@ Public MustInherit Class _CodFiscal
             objInfo.Natureza_cf = Me.Natureza_cf
             ' When Anexos_cf is null, objInfo.Anexos_cf is left unassigned, so the caller sees
             ' its initial value rather than a null marker.
-            If Me.IsColumnNull(ColumnNames.Anexos_cf) Then
-                Me.SetColumnNull(ColumnNames.Anexos_cf)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_cf) Then
                 objInfo.Anexos_cf = Me.Anexos_cf
             End If
             objInfo.UsrCad_cf = Me.UsrCad_cf

@@ -3393,80 +3393,52 @@ Public MustInherit Class _CodigoImposto
 			objCodigoImpostoInfo.AtInat_Cimp = Me.AtInat_Cimp
             ' For a null column, the matching info property is left at its default. On the info, a
             ' null and a default value therefore look the same.
-            If Me.IsColumnNull(ColumnNames.Variacao_Cimp) Then
-				Me.SetColumnNull(ColumnNames.Variacao_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.Variacao_Cimp) Then
 				objCodigoImpostoInfo.Variacao_Cimp = Me.Variacao_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.Periodicidade_Cimp) Then
-				Me.SetColumnNull(ColumnNames.Periodicidade_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.Periodicidade_Cimp) Then
 				objCodigoImpostoInfo.Periodicidade_Cimp = Me.Periodicidade_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.DebitoScpInc_Cimp) Then
-				Me.SetColumnNull(ColumnNames.DebitoScpInc_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.DebitoScpInc_Cimp) Then
 				objCodigoImpostoInfo.DebitoScpInc_Cimp = Me.DebitoScpInc_Cimp
             End If
 			' Num_Cimp is copied so the info can be passed back to Alter or Delete.
 			objCodigoImpostoInfo.Num_Cimp = Me.Num_Cimp
-            If Me.IsColumnNull(ColumnNames.CodFornProc_Cimp) Then
-				Me.SetColumnNull(ColumnNames.CodFornProc_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.CodFornProc_Cimp) Then
 				objCodigoImpostoInfo.CodFornProc_Cimp = Me.CodFornProc_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.NominalProc_Cimp) Then
-				Me.SetColumnNull(ColumnNames.NominalProc_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.NominalProc_Cimp) Then
 				objCodigoImpostoInfo.NominalProc_Cimp = Me.NominalProc_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.CodTv_Cimp) Then
-				Me.SetColumnNull(ColumnNames.CodTv_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.CodTv_Cimp) Then
 				objCodigoImpostoInfo.CodTv_Cimp = Me.CodTv_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.CodigoCMF_Cimp) Then
-				Me.SetColumnNull(ColumnNames.CodigoCMF_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.CodigoCMF_Cimp) Then
 				objCodigoImpostoInfo.CodigoCMF_Cimp = Me.CodigoCMF_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.HistLanc_Cimp) Then
-				Me.SetColumnNull(ColumnNames.HistLanc_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.HistLanc_Cimp) Then
 				objCodigoImpostoInfo.HistLanc_Cimp = Me.HistLanc_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.HistLancPago_Cimp) Then
-				Me.SetColumnNull(ColumnNames.HistLancPago_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.HistLancPago_Cimp) Then
 				objCodigoImpostoInfo.HistLancPago_Cimp = Me.HistLancPago_Cimp
             End If
 			objCodigoImpostoInfo.RegTributario_Cimp = Me.RegTributario_Cimp
 			objCodigoImpostoInfo.FornProcPrincipal_Cimp = Me.FornProcPrincipal_Cimp
 			objCodigoImpostoInfo.TipoPgto_Cimp = Me.TipoPgto_Cimp
-            If Me.IsColumnNull(ColumnNames.CapImpostoReceita_cimp) Then
-				Me.SetColumnNull(ColumnNames.CapImpostoReceita_cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.CapImpostoReceita_cimp) Then
 				objCodigoImpostoInfo.CapImpostoReceita_cimp = Me.CapImpostoReceita_cimp
             End If
-            If Me.IsColumnNull(ColumnNames.HistLancTxAdm_Cimp) Then
-				Me.SetColumnNull(ColumnNames.HistLancTxAdm_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.HistLancTxAdm_Cimp) Then
 				objCodigoImpostoInfo.HistLancTxAdm_Cimp = Me.HistLancTxAdm_Cimp
             End If
-            If Me.IsColumnNull(ColumnNames.NumCidade_Cimp) Then
-				Me.SetColumnNull(ColumnNames.NumCidade_Cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.NumCidade_Cimp) Then
 				objCodigoImpostoInfo.NumCidade_Cimp = Me.NumCidade_Cimp
             End If
 			objCodigoImpostoInfo.EnviarDCTF_Cimp = Me.EnviarDCTF_Cimp
-            If Me.IsColumnNull(ColumnNames.CAPReceitaVenda_cimp) Then
-				Me.SetColumnNull(ColumnNames.CAPReceitaVenda_cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.CAPReceitaVenda_cimp) Then
 				objCodigoImpostoInfo.CAPReceitaVenda_cimp = Me.CAPReceitaVenda_cimp
             End If
-            If Me.IsColumnNull(ColumnNames.HistLancReceitaVenda_cimp) Then
-				Me.SetColumnNull(ColumnNames.HistLancReceitaVenda_cimp) 
-			Else 
+            If Not Me.IsColumnNull(ColumnNames.HistLancReceitaVenda_cimp) Then
 				objCodigoImpostoInfo.HistLancReceitaVenda_cimp = Me.HistLancReceitaVenda_cimp
             End If
         End If

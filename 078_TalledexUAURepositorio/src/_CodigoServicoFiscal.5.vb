@@ -49,36 +49,25 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 
             ' Nullable columns follow one pattern. The info field is assigned only when the
             ' column has a value; otherwise it keeps the default of CodigoServicoFiscalInfo,
-            ' and the typed getter is not read. SetColumnNull acts on this entity, not on
-            ' data. The column name is a plain string the compiler does not check, so it must
-            ' match the name in CodigoServicoFiscalColumnNames.
-            If MyBase.IsColumnNull("NumCimpIRRF_csf") Then
-                MyBase.SetColumnNull("NumCimpIRRF_csf")
-            Else
+            ' and the typed getter is not read. The column name is a plain string the compiler
+            ' does not check, so it must match the name in CodigoServicoFiscalColumnNames.
+            If Not MyBase.IsColumnNull("NumCimpIRRF_csf") Then
                 data.NumCimpIRRF_csf = Me.NumCimpIRRF_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpPIS_csf") Then
-                MyBase.SetColumnNull("NumCimpPIS_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpPIS_csf") Then
                 data.NumCimpPIS_csf = Me.NumCimpPIS_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpCOFINS_csf") Then
-                MyBase.SetColumnNull("NumCimpCOFINS_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpCOFINS_csf") Then
                 data.NumCimpCOFINS_csf = Me.NumCimpCOFINS_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpCSLL_csf") Then
-                MyBase.SetColumnNull("NumCimpCSLL_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpCSLL_csf") Then
                 data.NumCimpCSLL_csf = Me.NumCimpCSLL_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpINSS_csf") Then
-                MyBase.SetColumnNull("NumCimpINSS_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpINSS_csf") Then
                 data.NumCimpINSS_csf = Me.NumCimpINSS_csf
             End If
 
@@ -88,9 +77,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
             data.PorcISS_csf = Me.PorcISS_csf
             data.DeduzirNfISS_csf = Me.DeduzirNfISS_csf
 
-            If MyBase.IsColumnNull("NumCimpISS_csf") Then
-                MyBase.SetColumnNull("NumCimpISS_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpISS_csf") Then
                 data.NumCimpISS_csf = Me.NumCimpISS_csf
             End If
 
@@ -98,9 +85,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 
             ' CodigoTtsr_csf is a VarChar of 9 on the parameter side and is copied only when
             ' not null.
-            If MyBase.IsColumnNull("CodigoTtsr_csf") Then
-                MyBase.SetColumnNull("CodigoTtsr_csf")
-            Else
+            If Not MyBase.IsColumnNull("CodigoTtsr_csf") Then
                 data.CodigoTtsr_csf = Me.CodigoTtsr_csf
             End If
 
@@ -110,115 +95,79 @@ Partial Public MustInherit Class _CodigoServicoFiscal
             data.PorcINSSAdicional_csf = Me.PorcINSSAdicional_csf
             data.DeduzirNfINSSAdicional_csf = Me.DeduzirNfINSSAdicional_csf
 
-            If MyBase.IsColumnNull("TipoINSSAdicional_csf") Then
-                MyBase.SetColumnNull("TipoINSSAdicional_csf")
-            Else
+            If Not MyBase.IsColumnNull("TipoINSSAdicional_csf") Then
                 data.TipoINSSAdicional_csf = Me.TipoINSSAdicional_csf
             End If
 
             ' CodigoCsrf_csf and CodigoTnrr_csf share the VarChar length of 5 in Parameters
             ' and are both guarded here.
-            If MyBase.IsColumnNull("CodigoCsrf_csf") Then
-                MyBase.SetColumnNull("CodigoCsrf_csf")
-            Else
+            If Not MyBase.IsColumnNull("CodigoCsrf_csf") Then
                 data.CodigoCsrf_csf = Me.CodigoCsrf_csf
             End If
 
-            If MyBase.IsColumnNull("CapISS_csf") Then
-                MyBase.SetColumnNull("CapISS_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapISS_csf") Then
                 data.CapISS_csf = Me.CapISS_csf
             End If
 
-            If MyBase.IsColumnNull("CapIRRF_csf") Then
-                MyBase.SetColumnNull("CapIRRF_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapIRRF_csf") Then
                 data.CapIRRF_csf = Me.CapIRRF_csf
             End If
 
-            If MyBase.IsColumnNull("CapPIS_csf") Then
-                MyBase.SetColumnNull("CapPIS_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapPIS_csf") Then
                 data.CapPIS_csf = Me.CapPIS_csf
             End If
 
-            If MyBase.IsColumnNull("CapCOFINS_csf") Then
-                MyBase.SetColumnNull("CapCOFINS_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapCOFINS_csf") Then
                 data.CapCOFINS_csf = Me.CapCOFINS_csf
             End If
 
-            If MyBase.IsColumnNull("CapCSLL_csf") Then
-                MyBase.SetColumnNull("CapCSLL_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapCSLL_csf") Then
                 data.CapCSLL_csf = Me.CapCSLL_csf
             End If
 
-            If MyBase.IsColumnNull("CapINSS_csf") Then
-                MyBase.SetColumnNull("CapINSS_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapINSS_csf") Then
                 data.CapINSS_csf = Me.CapINSS_csf
             End If
 
-            If MyBase.IsColumnNull("CodigoTnrr_csf") Then
-                MyBase.SetColumnNull("CodigoTnrr_csf")
-            Else
+            If Not MyBase.IsColumnNull("CodigoTnrr_csf") Then
                 data.CodigoTnrr_csf = Me.CodigoTnrr_csf
             End If
 
-            If MyBase.IsColumnNull("CodigoNbs_csf") Then
-                MyBase.SetColumnNull("CodigoNbs_csf")
-            Else
+            If Not MyBase.IsColumnNull("CodigoNbs_csf") Then
                 data.CodigoNbs_csf = Me.CodigoNbs_csf
             End If
 
             ' Every CBS and IBS identifier and code from here on is guarded. A row where none
             ' of them is filled leaves them all at the info object's defaults.
-            If MyBase.IsColumnNull("NumSTCBSIBS_csf") Then
-                MyBase.SetColumnNull("NumSTCBSIBS_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumSTCBSIBS_csf") Then
                 data.NumSTCBSIBS_csf = Me.NumSTCBSIBS_csf
             End If
 
-            If MyBase.IsColumnNull("NumClassTrib_csf") Then
-                MyBase.SetColumnNull("NumClassTrib_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumClassTrib_csf") Then
                 data.NumClassTrib_csf = Me.NumClassTrib_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpCBS_csf") Then
-                MyBase.SetColumnNull("NumCimpCBS_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpCBS_csf") Then
                 data.NumCimpCBS_csf = Me.NumCimpCBS_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpIBSUF_csf") Then
-                MyBase.SetColumnNull("NumCimpIBSUF_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpIBSUF_csf") Then
                 data.NumCimpIBSUF_csf = Me.NumCimpIBSUF_csf
             End If
 
-            If MyBase.IsColumnNull("NumCimpIBSMun_csf") Then
-                MyBase.SetColumnNull("NumCimpIBSMun_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumCimpIBSMun_csf") Then
                 data.NumCimpIBSMun_csf = Me.NumCimpIBSMun_csf
             End If
 
-            If MyBase.IsColumnNull("CapCBS_csf") Then
-                MyBase.SetColumnNull("CapCBS_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapCBS_csf") Then
                 data.CapCBS_csf = Me.CapCBS_csf
             End If
 
-            If MyBase.IsColumnNull("CapIBSUF_csf") Then
-                MyBase.SetColumnNull("CapIBSUF_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapIBSUF_csf") Then
                 data.CapIBSUF_csf = Me.CapIBSUF_csf
             End If
 
-            If MyBase.IsColumnNull("CapIBSMun_csf") Then
-                MyBase.SetColumnNull("CapIBSMun_csf")
-            Else
+            If Not MyBase.IsColumnNull("CapIBSMun_csf") Then
                 data.CapIBSMun_csf = Me.CapIBSMun_csf
             End If
 
@@ -229,36 +178,26 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 
             ' CodigoTctn_csf and CodigoTiop_csf are VarChar 6 parameters and are guarded the
             ' same way as the other code columns.
-            If MyBase.IsColumnNull("CodigoTctn_csf") Then
-                MyBase.SetColumnNull("CodigoTctn_csf")
-            Else
+            If Not MyBase.IsColumnNull("CodigoTctn_csf") Then
                 data.CodigoTctn_csf = Me.CodigoTctn_csf
             End If
 
             ' The Reg variants of the CBS/IBS situation and classification numbers are handled
             ' independently of NumSTCBSIBS_csf and NumClassTrib_csf above. One can be null
             ' while the other is set.
-            If MyBase.IsColumnNull("NumSTCBSIBSReg_csf") Then
-                MyBase.SetColumnNull("NumSTCBSIBSReg_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumSTCBSIBSReg_csf") Then
                 data.NumSTCBSIBSReg_csf = Me.NumSTCBSIBSReg_csf
             End If
 
-            If MyBase.IsColumnNull("NumClassTribReg_csf") Then
-                MyBase.SetColumnNull("NumClassTribReg_csf")
-            Else
+            If Not MyBase.IsColumnNull("NumClassTribReg_csf") Then
                 data.NumClassTribReg_csf = Me.NumClassTribReg_csf
             End If
 
-            If MyBase.IsColumnNull("CodigoTiop_csf") Then
-                MyBase.SetColumnNull("CodigoTiop_csf")
-            Else
+            If Not MyBase.IsColumnNull("CodigoTiop_csf") Then
                 data.CodigoTiop_csf = Me.CodigoTiop_csf
             End If
 
-            If MyBase.IsColumnNull("TipoOperacao_csf") Then
-                MyBase.SetColumnNull("TipoOperacao_csf")
-            Else
+            If Not MyBase.IsColumnNull("TipoOperacao_csf") Then
                 data.TipoOperacao_csf = Me.TipoOperacao_csf
             End If
 

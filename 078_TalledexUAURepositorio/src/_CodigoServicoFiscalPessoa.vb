@@ -3584,9 +3584,7 @@ Public MustInherit Class _CodigoServicoFiscalPessoa
             objCodigoServicoFiscalPessoaInfo.DeduzirNfINSSAdicional_csfp = Me.DeduzirNfINSSAdicional_csfp
             ' A NULL TipoINSSAdicional_csfp is not copied, so the returned info keeps its own
             ' default for that field.
-            If Me.IsColumnNull(ColumnNames.TipoINSSAdicional_csfp) Then
-                Me.SetColumnNull(ColumnNames.TipoINSSAdicional_csfp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoINSSAdicional_csfp) Then
                 objCodigoServicoFiscalPessoaInfo.TipoINSSAdicional_csfp = Me.TipoINSSAdicional_csfp
             End If
 

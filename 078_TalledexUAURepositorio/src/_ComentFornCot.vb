@@ -1042,57 +1042,37 @@ Public MustInherit Class _ComentFornCot
             objComentFornCot.TipoComent_cfc = Me.TipoComent_cfc
             ' For nullable columns the info field is assigned only when the column holds a
             ' value. A null column leaves the info field at its default.
-            If IsColumnNull("DtVencIni_cfc") Then
-                Me.SetColumnNull("DtVencIni_cfc")
-            Else
+            If Not IsColumnNull("DtVencIni_cfc") Then
                 objComentFornCot.DtVencIni_cfc = Me.DtVencIni_cfc
             End If
             objComentFornCot.EfetPgtoParc_cfc = Me.EfetPgtoParc_cfc
-            If IsColumnNull("QtdeParc_cfc") Then
-                Me.SetColumnNull("QtdeParc_cfc")
-            Else
+            If Not IsColumnNull("QtdeParc_cfc") Then
                 objComentFornCot.QtdeParc_cfc = Me.QtdeParc_cfc
             End If
-            If IsColumnNull("IntevParc_cfc") Then
-                Me.SetColumnNull("IntevParc_cfc")
-            Else
+            If Not IsColumnNull("IntevParc_cfc") Then
                 objComentFornCot.IntevParc_cfc = Me.IntevParc_cfc
             End If
-            If IsColumnNull("ObsPgto_cfc") Then
-                Me.SetColumnNull("ObsPgto_cfc")
-            Else
+            If Not IsColumnNull("ObsPgto_cfc") Then
                 objComentFornCot.ObsPgto_cfc = Me.ObsPgto_cfc
             End If
-            If IsColumnNull("ObsEntrega_cfc") Then
-                Me.SetColumnNull("ObsEntrega_cfc")
-            Else
+            If Not IsColumnNull("ObsEntrega_cfc") Then
                 objComentFornCot.ObsEntrega_cfc = Me.ObsEntrega_cfc
             End If
-            If IsColumnNull("TipoPgto_cfc") Then
-                Me.SetColumnNull("TipoPgto_cfc")
-            Else
+            If Not IsColumnNull("TipoPgto_cfc") Then
                 objComentFornCot.TipoPgto_cfc = Me.TipoPgto_cfc
             End If
             objComentFornCot.TemFrete_cfc = Me.TemFrete_cfc
-            If IsColumnNull("DiaIniVenc_cfc") Then
-                Me.SetColumnNull("DiaIniVenc_cfc")
-            Else
+            If Not IsColumnNull("DiaIniVenc_cfc") Then
                 objComentFornCot.DiaIniVenc_cfc = Me.DiaIniVenc_cfc
             End If
-            If IsColumnNull("QtdeEnt_cfc") Then
-                Me.SetColumnNull("QtdeEnt_cfc")
-            Else
+            If Not IsColumnNull("QtdeEnt_cfc") Then
                 objComentFornCot.QtdeEnt_cfc = Me.QtdeEnt_cfc
             End If
-            If IsColumnNull("IntervEnt_cfc") Then
-                Me.SetColumnNull("IntervEnt_cfc")
-            Else
+            If Not IsColumnNull("IntervEnt_cfc") Then
                 objComentFornCot.IntervEnt_cfc = Me.IntervEnt_cfc
             End If
             objComentFornCot.TipoCarencia_cfc = Me.TipoCarencia_cfc
-            If IsColumnNull("QtdeDiasEntr_cfc") Then
-                Me.SetColumnNull("QtdeDiasEntr_cfc")
-            Else
+            If Not IsColumnNull("QtdeDiasEntr_cfc") Then
                 objComentFornCot.QtdeDiasEntr_cfc = Me.QtdeDiasEntr_cfc
             End If
             objComentFornCot.ObsEntregaPersonalizada_cfc = Me.ObsEntregaPersonalizada_cfc

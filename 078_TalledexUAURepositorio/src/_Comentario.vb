@@ -764,21 +764,15 @@ Public Sub Item(ByVal Index As Integer)
 
 			' For a null optional column, nothing is assigned on the returned object, so that
 			' property keeps its initial state there.
-			If Me.IsColumnNull("Empresa_Com") Then
-				MyBase.SetColumnNull("Empresa_Com")
-			Else
+			If Not Me.IsColumnNull("Empresa_Com") Then
 				objComentarioInfo.Empresa_Com = Me.Empresa_Com
 			End If
 
-			If Me.IsColumnNull("Comentario_Com") Then
-				MyBase.SetColumnNull("Comentario_Com")
-			Else
+			If Not Me.IsColumnNull("Comentario_Com") Then
 				objComentarioInfo.Comentario_Com = Me.Comentario_Com
 			End If
 
-			If Me.IsColumnNull("Categoria_Com") Then
-				MyBase.SetColumnNull("Categoria_Com")
-			Else
+			If Not Me.IsColumnNull("Categoria_Com") Then
 				objComentarioInfo.Categoria_Com = Me.Categoria_Com
 			End If
 

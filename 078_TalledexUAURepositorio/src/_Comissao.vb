@@ -1440,32 +1440,22 @@ Public MustInherit Class _Comissao
 			info.Padrao_com = Me.Padrao_com
 			info.DataCad_com = Me.DataCad_com
 			info.UsrCad_com = Me.UsrCad_com
-			If MyBase.IsColumnNull(ColumnNames.ValidarTotComissao_com) Then
-				MyBase.SetColumnNull(ColumnNames.ValidarTotComissao_com)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValidarTotComissao_com) Then
 				info.ValidarTotComissao_com = Me.ValidarTotComissao_com
 			End If
 			info.Num_com = Me.Num_com
 			info.NumCfc_com = Me.NumCfc_com
-			If MyBase.IsColumnNull(ColumnNames.DataInicio_com) Then
-				MyBase.SetColumnNull(ColumnNames.DataInicio_com)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataInicio_com) Then
 				info.DataInicio_com = Me.DataInicio_com
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataTermino_com) Then
-				MyBase.SetColumnNull(ColumnNames.DataTermino_com)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataTermino_com) Then
 				info.DataTermino_com = Me.DataTermino_com
 			End If
 			info.AtInat_com = Me.AtInat_com
-			If MyBase.IsColumnNull(ColumnNames.FaixaInicial_com) Then
-				MyBase.SetColumnNull(ColumnNames.FaixaInicial_com)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.FaixaInicial_com) Then
 				info.FaixaInicial_com = Me.FaixaInicial_com
 			End If
-			If MyBase.IsColumnNull(ColumnNames.FaixaFinal_com) Then
-				MyBase.SetColumnNull(ColumnNames.FaixaFinal_com)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.FaixaFinal_com) Then
 				info.FaixaFinal_com = Me.FaixaFinal_com
 			End If
 			info.Excepcional_com = Me.Excepcional_com

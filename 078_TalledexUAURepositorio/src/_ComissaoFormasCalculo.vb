@@ -1471,14 +1471,10 @@ Private _joins As JoinsProxy = Nothing
             objComissaoFormasCalculo.Descr_cfc = Me.Descr_cfc
             ' A null Valor_cfc or UsrCad_cpc leaves the info's field at its default instead of
             ' reading the column.
-            If Me.IsColumnNull("Valor_cfc") Then
-                Me.SetColumnNull(_ComissaoFormasCalculo.ColumnNames.Valor_cfc)
-            Else
+            If Not Me.IsColumnNull("Valor_cfc") Then
                 objComissaoFormasCalculo.Valor_cfc = Me.Valor_cfc
             End If
-            If Me.IsColumnNull("UsrCad_cpc") Then
-                Me.SetColumnNull(_ComissaoFormasCalculo.ColumnNames.UsrCad_cpc)
-            Else
+            If Not Me.IsColumnNull("UsrCad_cpc") Then
                 objComissaoFormasCalculo.UsrCad_cpc = Me.UsrCad_cpc
             End If
             objComissaoFormasCalculo.DataCad_cpc = Me.DataCad_cpc

@@ -2040,23 +2040,17 @@ Public MustInherit Class _ComissaoParcelamento : Inherits Talledex.UAU.DAL.SqlCl
         objComissaoParcelamentoInfo.PorcentParcCom_cop= Me.PorcentParcCom_cop
         objComissaoParcelamentoInfo.NumCom_cop= Me.NumCom_cop
         ' When the column is NULL, the info's NumParcelaVenda_cop is not assigned.
-        If Me.IsColumnNull(ColumnNames.NumParcelaVenda_cop) Then
-            Me.SetColumnNull(ColumnNames.NumParcelaVenda_cop)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.NumParcelaVenda_cop) Then
             objComissaoParcelamentoInfo.NumParcelaVenda_cop= Me.NumParcelaVenda_cop
         End If
         objComissaoParcelamentoInfo.FormaLiberacao_cop= Me.FormaLiberacao_cop
         objComissaoParcelamentoInfo.CodPrimeiroIntegrante_cop= Me.CodPrimeiroIntegrante_cop
         ' When the column is NULL, the info's CodStatusEscritura_cop is not assigned.
-        If Me.IsColumnNull(ColumnNames.CodStatusEscritura_cop) Then
-            Me.SetColumnNull(ColumnNames.CodStatusEscritura_cop)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.CodStatusEscritura_cop) Then
             objComissaoParcelamentoInfo.CodStatusEscritura_cop= Me.CodStatusEscritura_cop
         End If
         ' When the column is NULL, the info's TipoPar_cop is not assigned.
-        If Me.IsColumnNull(ColumnNames.TipoPar_cop) Then
-            Me.SetColumnNull(ColumnNames.TipoPar_cop)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.TipoPar_cop) Then
             objComissaoParcelamentoInfo.TipoPar_cop= Me.TipoPar_cop
         End If
         objComissaoParcelamentoInfo.ParcelamentoAut_cop= Me.ParcelamentoAut_cop

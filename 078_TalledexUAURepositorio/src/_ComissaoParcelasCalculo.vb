@@ -1476,9 +1476,7 @@ Public MustInherit Class _ComissaoParcelasCalculo
           
             ' When NumParc_cpc is NULL, it is not copied, so the info keeps its own value for that
             ' column.
-            if IsColumnNull("NumParc_cpc") Then
-                SetColumnNull("NumParc_cpc")
-            Else
+            If Not IsColumnNull("NumParc_cpc") Then
                 objComissaoParcelasCalculoInfo.NumParc_cpc  = NumParc_cpc
             End If
             

@@ -926,54 +926,34 @@ Public MustInherit Class _CompIns
 			' When a data column is null, the matching field of the returned info is not
 			' assigned and keeps its default. No value is read through the typed getter in
 			' that case.
-			If MyBase.IsColumnNull(ColumnNames.Coef_cins) Then
-				MyBase.SetColumnNull(ColumnNames.Coef_cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Coef_cins) Then
 				objCompInsInfo.Coef_cins = Me.Coef_cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CoefOri_cins) Then
-				MyBase.SetColumnNull(ColumnNames.CoefOri_cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CoefOri_cins) Then
 				objCompInsInfo.CoefOri_cins = Me.CoefOri_cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Preco_cins) Then
-				MyBase.SetColumnNull(ColumnNames.Preco_cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Preco_cins) Then
 				objCompInsInfo.Preco_cins = Me.Preco_cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Anexos_Cins) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_Cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_Cins) Then
 				objCompInsInfo.Anexos_Cins = Me.Anexos_Cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.EmpresaI_Cins) Then
-				MyBase.SetColumnNull(ColumnNames.EmpresaI_Cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.EmpresaI_Cins) Then
 				objCompInsInfo.EmpresaI_Cins = Me.EmpresaI_Cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.PrecoSaldo_Cins) Then
-				MyBase.SetColumnNull(ColumnNames.PrecoSaldo_Cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.PrecoSaldo_Cins) Then
 				objCompInsInfo.PrecoSaldo_Cins = Me.PrecoSaldo_Cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.PrecoRealizado_Cins) Then
-				MyBase.SetColumnNull(ColumnNames.PrecoRealizado_Cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.PrecoRealizado_Cins) Then
 				objCompInsInfo.PrecoRealizado_Cins = Me.PrecoRealizado_Cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ValorComp_cins) Then
-				MyBase.SetColumnNull(ColumnNames.ValorComp_cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValorComp_cins) Then
 				objCompInsInfo.ValorComp_cins = Me.ValorComp_cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ValorAjuste_Cins) Then
-				MyBase.SetColumnNull(ColumnNames.ValorAjuste_Cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValorAjuste_Cins) Then
 				objCompInsInfo.ValorAjuste_Cins = Me.ValorAjuste_Cins
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ValorEstorno_Cins) Then
-				MyBase.SetColumnNull(ColumnNames.ValorEstorno_Cins)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValorEstorno_Cins) Then
 				objCompInsInfo.ValorEstorno_Cins = Me.ValorEstorno_Cins
 			End If
 		End If

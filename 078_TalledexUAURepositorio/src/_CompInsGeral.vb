@@ -1791,146 +1791,89 @@ Public MustInherit Class _CompInsGeral
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objCompInsGeral.Comp_cins = Me.Comp_cins
 			objCompInsGeral.Ins_cins = Me.Ins_cins
-			' For a null column, the info field is left at its default. The SetColumnNull call
-			' acts on this entity's own column, which is already null.
-			If Me.IsColumnNull("Coef_cins") Then
-				Me.SetColumnNull("Coef_cins")
-			Else
+			' For a null column, the info field is left at its default.
+			If Not Me.IsColumnNull("Coef_cins") Then
 				objCompInsGeral.Coef_cins = Me.Coef_cins
 			End If
-			If Me.IsColumnNull("Tins_cins") Then
-				Me.SetColumnNull("Tins_cins")
-			Else
+			If Not Me.IsColumnNull("Tins_cins") Then
 				objCompInsGeral.Tins_cins = Me.Tins_cins
 			End If
-			If Me.IsColumnNull("Tvenc_cins") Then
-				Me.SetColumnNull("Tvenc_cins")
-			Else
+			If Not Me.IsColumnNull("Tvenc_cins") Then
 				objCompInsGeral.Tvenc_cins = Me.Tvenc_cins
 			End If
-			If Me.IsColumnNull("Preco_cins") Then
-				Me.SetColumnNull("Preco_cins")
-			Else
+			If Not Me.IsColumnNull("Preco_cins") Then
 				objCompInsGeral.Preco_cins = Me.Preco_cins
 			End If
-			If Me.IsColumnNull("Moeda_cins") Then
-				Me.SetColumnNull("Moeda_cins")
-			Else
+			If Not Me.IsColumnNull("Moeda_cins") Then
 				objCompInsGeral.Moeda_cins = Me.Moeda_cins
 			End If
-			If Me.IsColumnNull("DtCot_cins") Then
-				Me.SetColumnNull("DtCot_cins")
-			Else
+			If Not Me.IsColumnNull("DtCot_cins") Then
 				objCompInsGeral.DtCot_cins = Me.DtCot_cins
 			End If
-			If Me.IsColumnNull("Compra_cins") Then
-				Me.SetColumnNull("Compra_cins")
-			Else
+			If Not Me.IsColumnNull("Compra_cins") Then
 				objCompInsGeral.Compra_cins = Me.Compra_cins
 			End If
-			If Me.IsColumnNull("Antec_cins") Then
-				Me.SetColumnNull("Antec_cins")
-			Else
+			If Not Me.IsColumnNull("Antec_cins") Then
 				objCompInsGeral.Antec_cins = Me.Antec_cins
 			End If
-			If Me.IsColumnNull("Util_cins") Then
-				Me.SetColumnNull("Util_cins")
-			Else
+			If Not Me.IsColumnNull("Util_cins") Then
 				objCompInsGeral.Util_cins = Me.Util_cins
 			End If
-			If Me.IsColumnNull("NCompra_cins") Then
-				Me.SetColumnNull("NCompra_cins")
-			Else
+			If Not Me.IsColumnNull("NCompra_cins") Then
 				objCompInsGeral.NCompra_cins = Me.NCompra_cins
 			End If
-			If Me.IsColumnNull("Est_cins") Then
-				Me.SetColumnNull("Est_cins")
-			Else
+			If Not Me.IsColumnNull("Est_cins") Then
 				objCompInsGeral.Est_cins = Me.Est_cins
 			End If
-			If Me.IsColumnNull("TPagto_cins") Then
-				Me.SetColumnNull("TPagto_cins")
-			Else
+			If Not Me.IsColumnNull("TPagto_cins") Then
 				objCompInsGeral.TPagto_cins = Me.TPagto_cins
 			End If
-			If Me.IsColumnNull("Categ_cins") Then
-				Me.SetColumnNull("Categ_cins")
-			Else
+			If Not Me.IsColumnNull("Categ_cins") Then
 				objCompInsGeral.Categ_cins = Me.Categ_cins
 			End If
-			If Me.IsColumnNull("IntExt_cins") Then
-				Me.SetColumnNull("IntExt_cins")
-			Else
+			If Not Me.IsColumnNull("IntExt_cins") Then
 				objCompInsGeral.IntExt_cins = Me.IntExt_cins
 			End If
-			If Me.IsColumnNull("G1G2_cins") Then
-				Me.SetColumnNull("G1G2_cins")
-			Else
+			If Not Me.IsColumnNull("G1G2_cins") Then
 				objCompInsGeral.G1G2_cins = Me.G1G2_cins
 			End If
-			If Me.IsColumnNull("Cap_cins") Then
-				Me.SetColumnNull("Cap_cins")
-			Else
+			If Not Me.IsColumnNull("Cap_cins") Then
 				objCompInsGeral.Cap_cins = Me.Cap_cins
 			End If
-			If Me.IsColumnNull("Mao_cins") Then
-				Me.SetColumnNull("Mao_cins")
-			Else
+			If Not Me.IsColumnNull("Mao_cins") Then
 				objCompInsGeral.Mao_cins = Me.Mao_cins
 			End If
-			If Me.IsColumnNull("Encargo_cins") Then
-				Me.SetColumnNull("Encargo_cins")
-			Else
+			If Not Me.IsColumnNull("Encargo_cins") Then
 				objCompInsGeral.Encargo_cins = Me.Encargo_cins
 			End If
-			If Me.IsColumnNull("TCompra_cins") Then
-				Me.SetColumnNull("TCompra_cins")
-			Else
+			If Not Me.IsColumnNull("TCompra_cins") Then
 				objCompInsGeral.TCompra_cins = Me.TCompra_cins
 			End If
-			If Me.IsColumnNull("NTVenc_cins") Then
-				Me.SetColumnNull("NTVenc_cins")
-			Else
+			If Not Me.IsColumnNull("NTVenc_cins") Then
 				objCompInsGeral.NTVenc_cins = Me.NTVenc_cins
 			End If
-			If Me.IsColumnNull("DtVenc_cins") Then
-				Me.SetColumnNull("DtVenc_cins")
-			Else
+			If Not Me.IsColumnNull("DtVenc_cins") Then
 				objCompInsGeral.DtVenc_cins = Me.DtVenc_cins
 			End If
-			If Me.IsColumnNull("Tipo_cins") Then
-				Me.SetColumnNull("Tipo_cins")
-			Else
+			If Not Me.IsColumnNull("Tipo_cins") Then
 				objCompInsGeral.Tipo_cins = Me.Tipo_cins
 			End If
-			If Me.IsColumnNull("CoefProd_cins") Then
-				Me.SetColumnNull("CoefProd_cins")
-			Else
+			If Not Me.IsColumnNull("CoefProd_cins") Then
 				objCompInsGeral.CoefProd_cins = Me.CoefProd_cins
 			End If
-			If Me.IsColumnNull("CoefImProd_cins") Then
-				Me.SetColumnNull("CoefImProd_cins")
-			Else
+			If Not Me.IsColumnNull("CoefImProd_cins") Then
 				objCompInsGeral.CoefImProd_cins = Me.CoefImProd_cins
 			End If
-			If Me.IsColumnNull("DMT_cins") Then
-				Me.SetColumnNull("DMT_cins")
-			Else
+			If Not Me.IsColumnNull("DMT_cins") Then
 				objCompInsGeral.DMT_cins = Me.DMT_cins
 			End If
-			If Me.IsColumnNull("PrecoImProd_cins") Then
-				Me.SetColumnNull("PrecoImProd_cins")
-			Else
+			If Not Me.IsColumnNull("PrecoImProd_cins") Then
 				objCompInsGeral.PrecoImProd_cins = Me.PrecoImProd_cins
 			End If
-			If Me.IsColumnNull("CivilPes_cins") Then
-				Me.SetColumnNull("CivilPes_cins")
-			Else
+			If Not Me.IsColumnNull("CivilPes_cins") Then
 				objCompInsGeral.CivilPes_cins = Me.CivilPes_cins
 			End If
-			If Me.IsColumnNull("Anexos_Cins") Then
-				Me.SetColumnNull("Anexos_Cins")
-			Else
+			If Not Me.IsColumnNull("Anexos_Cins") Then
 				objCompInsGeral.Anexos_Cins = Me.Anexos_Cins
 			End If
 			' Unid_cins is read without a null check, matching AddNew.

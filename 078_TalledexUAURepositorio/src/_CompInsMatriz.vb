@@ -1178,19 +1178,13 @@ End Class
            objCompInsMatrizInfo.UsrCad_CinsM = Me.UsrCad_CinsM
            objCompInsMatrizInfo.DataCad_CInsM = Me.DataCad_CInsM
            ' A null optional column leaves the matching info property unassigned, at its default.
-           If (IsColumnNull(ColumnNames.UsrAlt_CInsM)) Then
-               MyBase.SetColumnNull(ColumnNames.UsrAlt_CInsM)
-           Else
+           If Not IsColumnNull(ColumnNames.UsrAlt_CInsM) Then
                objCompInsMatrizInfo.UsrAlt_CInsM = Me.UsrAlt_CInsM
            End If
-           If (IsColumnNull(ColumnNames.DataAlt_CInsM)) Then
-               MyBase.SetColumnNull(ColumnNames.DataAlt_CInsM)
-           Else
+           If Not IsColumnNull(ColumnNames.DataAlt_CInsM) Then
                objCompInsMatrizInfo.DataAlt_CInsM = Me.DataAlt_CInsM
            End If
-           If (IsColumnNull(ColumnNames.Anexos_CInsM)) Then
-               MyBase.SetColumnNull(ColumnNames.Anexos_CInsM)
-           Else
+           If Not IsColumnNull(ColumnNames.Anexos_CInsM) Then
                objCompInsMatrizInfo.Anexos_CInsM = Me.Anexos_CInsM
            End If
 

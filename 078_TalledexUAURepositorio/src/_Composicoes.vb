@@ -2600,21 +2600,14 @@ Public MustInherit Class _Composicoes
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objComposicoesInfo.Cod_comp = Me.Cod_comp
-            ' A null column is marked null again on the entity and left unassigned on the transfer
-            ' object.
-            If Me.IsColumnNull("Descr_comp") Then
-                Me.SetColumnNull("Descr_comp")
-            Else
+            ' A null column is left unassigned on the transfer object.
+            If Not Me.IsColumnNull("Descr_comp") Then
                 objComposicoesInfo.Descr_comp = Me.Descr_comp
             End If
-            If Me.IsColumnNull("Unid_comp") Then
-                Me.SetColumnNull("Unid_comp")
-            Else
+            If Not Me.IsColumnNull("Unid_comp") Then
                 objComposicoesInfo.Unid_comp = Me.Unid_comp
             End If
-            If Me.IsColumnNull("Prod_comp") Then
-                Me.SetColumnNull("Prod_comp")
-            Else
+            If Not Me.IsColumnNull("Prod_comp") Then
                 objComposicoesInfo.Prod_comp = Me.Prod_comp
             End If
             ' Read without a null test, matching the way AddNew writes this column.
@@ -2622,106 +2615,66 @@ Public MustInherit Class _Composicoes
 
             objComposicoesInfo.Acab_comp = Me.Acab_comp
 
-            If Me.IsColumnNull("Custo_comp") Then
-                Me.SetColumnNull("Custo_comp")
-            Else
+            If Not Me.IsColumnNull("Custo_comp") Then
                 objComposicoesInfo.Custo_comp = Me.Custo_comp
             End If
-            If Me.IsColumnNull("Status_comp") Then
-                Me.SetColumnNull("Status_comp")
-            Else
+            If Not Me.IsColumnNull("Status_comp") Then
                 objComposicoesInfo.Status_comp = Me.Status_comp
             End If
-            If Me.IsColumnNull("UsrCad_comp") Then
-                Me.SetColumnNull("UsrCad_comp")
-            Else
+            If Not Me.IsColumnNull("UsrCad_comp") Then
                 objComposicoesInfo.UsrCad_comp = Me.UsrCad_comp
             End If
-            If Me.IsColumnNull("CivilPes_comp") Then
-                Me.SetColumnNull("CivilPes_comp")
-            Else
+            If Not Me.IsColumnNull("CivilPes_comp") Then
                 objComposicoesInfo.CivilPes_comp = Me.CivilPes_comp
             End If
             objComposicoesInfo.AtInat_comp = Me.AtInat_comp
 
-            If Me.IsColumnNull("DataCad_comp") Then
-                Me.SetColumnNull("DataCad_comp")
-            Else
+            If Not Me.IsColumnNull("DataCad_comp") Then
                 objComposicoesInfo.DataCad_comp = Me.DataCad_comp
             End If
-            If Me.IsColumnNull("UsrAlt_comp") Then
-                Me.SetColumnNull("UsrAlt_comp")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_comp") Then
                 objComposicoesInfo.UsrAlt_comp = Me.UsrAlt_comp
             End If
-            If Me.IsColumnNull("DataAlt_comp") Then
-                Me.SetColumnNull("DataAlt_comp")
-            Else
+            If Not Me.IsColumnNull("DataAlt_comp") Then
                 objComposicoesInfo.DataAlt_comp = Me.DataAlt_comp
             End If
-            If Me.IsColumnNull("Anexos_Comp") Then
-                Me.SetColumnNull("Anexos_Comp")
-            Else
+            If Not Me.IsColumnNull("Anexos_Comp") Then
                 objComposicoesInfo.Anexos_Comp = Me.Anexos_Comp
             End If
-            If Me.IsColumnNull("Categ_comp") Then
-                Me.SetColumnNull("Categ_comp")
-            Else
+            If Not Me.IsColumnNull("Categ_comp") Then
                 objComposicoesInfo.Categ_comp = Me.Categ_comp
             End If
-            If Me.IsColumnNull("Cap_Comp") Then
-                Me.SetColumnNull("Cap_Comp")
-            Else
+            If Not Me.IsColumnNull("Cap_Comp") Then
                 objComposicoesInfo.Cap_Comp = Me.Cap_Comp
             End If
-            If Me.IsColumnNull("NCM_comp") Then
-                Me.SetColumnNull("NCM_comp")
-            Else
+            If Not Me.IsColumnNull("NCM_comp") Then
                 objComposicoesInfo.NCM_comp = Me.NCM_comp
             End If
-            If Me.IsColumnNull("CapEstorno_comp") Then
-                Me.SetColumnNull("CapEstorno_comp")
-            Else
+            If Not Me.IsColumnNull("CapEstorno_comp") Then
                 objComposicoesInfo.CapEstorno_comp = Me.CapEstorno_comp
             End If
-            If Me.IsColumnNull("NumApi_comp") Then
-                Me.SetColumnNull("NumApi_comp")
-            Else
+            If Not Me.IsColumnNull("NumApi_comp") Then
                 objComposicoesInfo.NumApi_comp = Me.NumApi_comp
             End If
-            If Me.IsColumnNull("NumCsf_comp") Then
-                Me.SetColumnNull("NumCsf_comp")
-            Else
+            If Not Me.IsColumnNull("NumCsf_comp") Then
                 objComposicoesInfo.NumCsf_comp = Me.NumCsf_comp
             End If
-            If Me.IsColumnNull("CEST_comp") Then
-                Me.SetColumnNull("CEST_comp")
-            Else
+            If Not Me.IsColumnNull("CEST_comp") Then
                 objComposicoesInfo.CEST_comp = Me.CEST_comp
             End If
-            If Me.IsColumnNull("CapTransacaoFin_comp") Then
-                Me.SetColumnNull("CapTransacaoFin_comp")
-            Else
+            If Not Me.IsColumnNull("CapTransacaoFin_comp") Then
                 objComposicoesInfo.CapTransacaoFin_comp = Me.CapTransacaoFin_comp
             End If
-            If Me.IsColumnNull("CategMovFin_comp") Then
-                Me.SetColumnNull("CategMovFin_comp")
-            Else
+            If Not Me.IsColumnNull("CategMovFin_comp") Then
                 objComposicoesInfo.CategMovFin_comp = Me.CategMovFin_comp
             End If
-            If Me.IsColumnNull("PorcTolEntrega_comp") Then
-                Me.SetColumnNull("PorcTolEntrega_comp")
-            Else
+            If Not Me.IsColumnNull("PorcTolEntrega_comp") Then
                 objComposicoesInfo.PorcTolEntrega_comp = Me.PorcTolEntrega_comp
             End If
-            If Me.IsColumnNull("PorcTotPrecoUnit_comp") Then
-                Me.SetColumnNull("PorcTotPrecoUnit_comp")
-            Else
+            If Not Me.IsColumnNull("PorcTotPrecoUnit_comp") Then
                 objComposicoesInfo.PorcTotPrecoUnit_comp = Me.PorcTotPrecoUnit_comp
             End If
-            If Me.IsColumnNull("PorcTotPrecoUnitReducao_comp") Then
-                Me.SetColumnNull("PorcTotPrecoUnitReducao_comp")
-            Else
+            If Not Me.IsColumnNull("PorcTotPrecoUnitReducao_comp") Then
                 objComposicoesInfo.PorcTotPrecoUnitReducao_comp = Me.PorcTotPrecoUnitReducao_comp
             End If
         End If

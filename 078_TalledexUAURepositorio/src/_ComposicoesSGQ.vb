@@ -1518,34 +1518,22 @@ End Property
             'CASO O CAMPO SENDO DA COR DA PK NAO MUDAR ESSA LINHA
             objComposicoesSGQInfo.CodComp_comp = Me.CodComp_comp
             'CASO NAO SEJA PK MONTAR A LINHA DE CAMPO IGUAL AO ABAIXO
-            If Me.IsColumnNull(ColumnNames.Crite_comp) Then
-                Me.SetColumnNull(ColumnNames.Crite_comp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Crite_comp) Then
                 objComposicoesSGQInfo.Crite_comp = Me.Crite_comp
             End If
-            If Me.IsColumnNull(ColumnNames.Tipo_comp) Then
-                Me.SetColumnNull(ColumnNames.Tipo_comp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_comp) Then
                 objComposicoesSGQInfo.Tipo_comp = Me.Tipo_comp
             End If
-            If Me.IsColumnNull(ColumnNames.Iden_comp) Then
-                Me.SetColumnNull(ColumnNames.Iden_comp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Iden_comp) Then
                 objComposicoesSGQInfo.Iden_comp = Me.Iden_comp
             End If
-            If Me.IsColumnNull(ColumnNames.Orienta_comp) Then
-                Me.SetColumnNull(ColumnNames.Orienta_comp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Orienta_comp) Then
                 objComposicoesSGQInfo.Orienta_comp = Me.Orienta_comp
             End If
-            If Me.IsColumnNull(ColumnNames.Obs_comp) Then
-                Me.SetColumnNull(ColumnNames.Obs_comp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obs_comp) Then
                 objComposicoesSGQInfo.Obs_comp = Me.Obs_comp
             End If
-            If Me.IsColumnNull(ColumnNames.Verifi_comp) Then
-                Me.SetColumnNull(ColumnNames.Verifi_comp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Verifi_comp) Then
                 objComposicoesSGQInfo.Verifi_comp = Me.Verifi_comp
             End If
             ' This is copied unconditionally, like the key.

@@ -741,14 +741,10 @@ Public MustInherit Class _CondicaoAmbientalTrabalho
 	        objCondicaoAmbientalTrabalhoInfo.CodEmp_cAmbTrab = Me.CodEmp_cAmbTrab
 	        ' When CodObra or Anexo is null, the matching info property is left unset instead
 	        ' of receiving a converted value.
-	        If MyBase.IsColumnNull("CodObra_cAmbTrab") Then
-	            MyBase.SetColumnNull("CodObra_cAmbTrab")
-	        Else
+	        If Not MyBase.IsColumnNull("CodObra_cAmbTrab") Then
 	            objCondicaoAmbientalTrabalhoInfo.CodObra_cAmbTrab = Me.CodObra_cAmbTrab
 	        End If
-	        If MyBase.IsColumnNull("Anexo_cAmbTrab") Then
-	            MyBase.SetColumnNull("Anexo_cAmbTrab")
-	        Else
+	        If Not MyBase.IsColumnNull("Anexo_cAmbTrab") Then
 	            objCondicaoAmbientalTrabalhoInfo.Anexo_cAmbTrab = Me.Anexo_cAmbTrab
 	        End If
 	        objCondicaoAmbientalTrabalhoInfo.UsrAlt_cAmbTrab = Me.UsrAlt_cAmbTrab

@@ -2204,62 +2204,40 @@ Public MustInherit Class _ConfigAprovacaoGrupoDeEmpresa
 			objConfigAprovacaoGrupoDeEmpresaInfo.CodGrpEmp_caep = Me.CodGrpEmp_caep
 			' A NULL column leaves the matching info field unassigned, so info reports it as not
 			' set.
-			If (MyBase.IsColumnNull("NumAprovacaoContrato_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoContrato_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoContrato_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoContrato_caep = Me.NumAprovacaoContrato_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoMedicao_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoMedicao_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoMedicao_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoMedicao_caep = Me.NumAprovacaoMedicao_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoSolicitacaoPgto_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoSolicitacaoPgto_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoSolicitacaoPgto_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoSolicitacaoPgto_caep = Me.NumAprovacaoSolicitacaoPgto_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoEmissaoPgto_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoEmissaoPgto_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoEmissaoPgto_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoEmissaoPgto_caep = Me.NumAprovacaoEmissaoPgto_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoItensPedido_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoItensPedido_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoItensPedido_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoItensPedido_caep = Me.NumAprovacaoItensPedido_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoSimulacao_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoSimulacao_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoSimulacao_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoSimulacao_caep = Me.NumAprovacaoSimulacao_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoCotacaoPorObra_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoCotacaoPorObra_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoCotacaoPorObra_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoCotacaoPorObra_caep = Me.NumAprovacaoCotacaoPorObra_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoItensExtrapolados_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoItensExtrapolados_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoItensExtrapolados_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoItensExtrapolados_caep = Me.NumAprovacaoItensExtrapolados_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoRequisicao_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoRequisicao_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoRequisicao_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoRequisicao_caep = Me.NumAprovacaoRequisicao_caep
 			End if
 			' UtilizarAprovacoes_caep is copied without a NULL check, just as AddNew writes it
 			' without one.
 			objConfigAprovacaoGrupoDeEmpresaInfo.UtilizarAprovacoes_caep = Me.UtilizarAprovacoes_caep
-			If (MyBase.IsColumnNull("NumAprovFechaCompra_caep")) Then
-				MyBase.SetColumnNull("NumAprovFechaCompra_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovFechaCompra_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovFechaCompra_caep = Me.NumAprovFechaCompra_caep
 			End if
-			If (MyBase.IsColumnNull("NumAprovacaoFatDireto_caep")) Then
-				MyBase.SetColumnNull("NumAprovacaoFatDireto_caep")			
-			Else
+			If Not MyBase.IsColumnNull("NumAprovacaoFatDireto_caep") Then
 				objConfigAprovacaoGrupoDeEmpresaInfo.NumAprovacaoFatDireto_caep = Me.NumAprovacaoFatDireto_caep
 			End if
 		End If

@@ -716,62 +716,44 @@ Public MustInherit Class _ConfigAprovacaoGruposDeObra
 
 			' A NULL column leaves the matching Info member at its default. The Info then
 			' reports that column as not set, and AddNew(Info) turns it back into NULL.
-			If Me.IsColumnNull("NumAprovacaoContrato_caeo") Then
-				Me.SetColumnNull("NumAprovacaoContrato_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoContrato_caeo") Then
 				GetInfoData.[NumAprovacaoContrato_caeo] = Me.[NumAprovacaoContrato_caeo]
 			End If
 
-			If Me.IsColumnNull("NumAprovacaoMedicao_caeo") Then
-				Me.SetColumnNull("NumAprovacaoMedicao_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoMedicao_caeo") Then
 				GetInfoData.[NumAprovacaoMedicao_caeo] = Me.[NumAprovacaoMedicao_caeo]
 			End If
 
-			If Me.IsColumnNull("NumAprovacaoSolicitacaoPgto_caeo") Then
-				Me.SetColumnNull("NumAprovacaoSolicitacaoPgto_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoSolicitacaoPgto_caeo") Then
 				GetInfoData.[NumAprovacaoSolicitacaoPgto_caeo] = Me.[NumAprovacaoSolicitacaoPgto_caeo]
 			End If
 
-			If Me.IsColumnNull("NumAprovacaoItensPedido_caeo") Then
-				Me.SetColumnNull("NumAprovacaoItensPedido_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoItensPedido_caeo") Then
 				GetInfoData.[NumAprovacaoItensPedido_caeo] = Me.[NumAprovacaoItensPedido_caeo]
 			End If
 
-			If Me.IsColumnNull("NumAprovacaoCotacaoPorObra_caeo") Then
-				Me.SetColumnNull("NumAprovacaoCotacaoPorObra_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoCotacaoPorObra_caeo") Then
 				GetInfoData.[NumAprovacaoCotacaoPorObra_caeo] = Me.[NumAprovacaoCotacaoPorObra_caeo]
 			End If
 
-			If Me.IsColumnNull("NumAprovacaoItensExtrapolados_caeo") Then
-				Me.SetColumnNull("NumAprovacaoItensExtrapolados_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoItensExtrapolados_caeo") Then
 				GetInfoData.[NumAprovacaoItensExtrapolados_caeo] = Me.[NumAprovacaoItensExtrapolados_caeo]
 			End If
 
-			If Me.IsColumnNull("NumAprovacaoRequisicao_caeo") Then
-				Me.SetColumnNull("NumAprovacaoRequisicao_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoRequisicao_caeo") Then
 				GetInfoData.[NumAprovacaoRequisicao_caeo] = Me.[NumAprovacaoRequisicao_caeo]
 			End If
 
 			' These two columns are copied without a null check, as in AddNew(Info).
 			GetInfoData.[UtilizarAprovacoes_caeo] = Me.[UtilizarAprovacoes_caeo]
 
-			If Me.IsColumnNull("NumAprovFechaCompra_caeo") Then
-				Me.SetColumnNull("NumAprovFechaCompra_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovFechaCompra_caeo") Then
 				GetInfoData.[NumAprovFechaCompra_caeo] = Me.[NumAprovFechaCompra_caeo]
 			End If
 
 			GetInfoData.[AlterarParcialContAprov_caeo] = Me.[AlterarParcialContAprov_caeo]
 
-			If Me.IsColumnNull("NumAprovacaoFatDireto_caeo") Then
-				Me.SetColumnNull("NumAprovacaoFatDireto_caeo")
-			Else
+			If Not Me.IsColumnNull("NumAprovacaoFatDireto_caeo") Then
 				GetInfoData.[NumAprovacaoFatDireto_caeo] = Me.[NumAprovacaoFatDireto_caeo]
 			End If
 

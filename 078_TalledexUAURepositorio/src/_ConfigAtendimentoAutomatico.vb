@@ -1126,9 +1126,7 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 		
 		' When UsrResp_caa is null, the Info property is left at its default and is not
 		' assigned.
-		If MyBase.IsColumnNull(ColumnNames.[UsrResp_caa]) Then
-			MyBase.SetColumnNull(ColumnNames.[UsrResp_caa])
-		Else
+		If Not MyBase.IsColumnNull(ColumnNames.[UsrResp_caa]) Then
 			objConfigAtendimentoAutomaticoInfo.UsrResp_caa = Me.[UsrResp_caa]
 		End If
 		

@@ -1551,28 +1551,20 @@ Public MustInherit Class _ConfigAtendimentoUAUWEB
 				_InfoData.AtInat_CfgAtdWeb =  Me.AtInat_CfgAtdWeb
 				            ' A NULL column is left at the info's default value instead of being
 				            ' copied.
-				            If Me.IsColumnNull("UsrResp_CfgAtdWeb") then
-				                Me.SetColumnNull("UsrResp_CfgAtdWeb")
-				            Else
+				            If Not Me.IsColumnNull("UsrResp_CfgAtdWeb") Then
 				                _InfoData.UsrResp_CfgAtdWeb =  Me.UsrResp_CfgAtdWeb
 				            End If
 				
-				If Me.IsColumnNull("NumCanalComunicacao_CfgAtdWeb") Then
-				    Me.SetColumnNull("NumCanalComunicacao_CfgAtdWeb")
-				Else
+				If Not Me.IsColumnNull("NumCanalComunicacao_CfgAtdWeb") Then
 				    _InfoData.NumCanalComunicacao_CfgAtdWeb =  Me.NumCanalComunicacao_CfgAtdWeb
 				End If
 				
-				If Me.IsColumnNull("PermiteAcompanhamento_CfgAtdWeb") Then
-				    Me.SetColumnNull("PermiteAcompanhamento_CfgAtdWeb")
-				Else
+				If Not Me.IsColumnNull("PermiteAcompanhamento_CfgAtdWeb") Then
 				    _InfoData.PermiteAcompanhamento_CfgAtdWeb =  Me.PermiteAcompanhamento_CfgAtdWeb
 				End If
 				
 				_InfoData.RetorAten_CfgAtdWeb =  Me.RetorAten_CfgAtdWeb
-				If Me.IsColumnNull("VisualizaAtendCategUauWeb_CfgAtdWeb") Then
-				    Me.SetColumnNull("VisualizaAtendCategUauWeb_CfgAtdWeb")
-				Else
+				If Not Me.IsColumnNull("VisualizaAtendCategUauWeb_CfgAtdWeb") Then
 				    _InfoData.VisualizaAtendCategUauWeb_CfgAtdWeb =  Me.VisualizaAtendCategUauWeb_CfgAtdWeb
 				End If
 				

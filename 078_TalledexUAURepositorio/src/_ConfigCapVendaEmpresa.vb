@@ -1220,9 +1220,7 @@ Inherits SqlClientEntity
         		objConfigCapVendaEmpresaInfo.Padrao_ccve = Me.Padrao_ccve
                 ' When TipoPar_ccve is null, the info's TipoPar_ccve is not assigned, so the
                 ' caller sees that property's default rather than a converted null.
-                if Me.IsColumnNull(ColumnNames.TipoPar_ccve) Then
-                    Me.SetColumnNull(ColumnNames.TipoPar_ccve)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.TipoPar_ccve) Then
         		objConfigCapVendaEmpresaInfo.TipoPar_ccve = Me.TipoPar_ccve
                 End If
 

@@ -619,9 +619,7 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
             objConfigCobrancaAutoInfo.BoletoComReciboSacadoDetalhadoShop_cca = Me.BoletoComReciboSacadoDetalhadoShop_cca
             ' A null EmailRemetente_cca is not read. The property stays unset on the returned
             ' object.
-            If Me.IsColumnNull(ConfigCobrancaAuto.ColumnNames.EmailRemetente_cca) Then
-                Me.SetColumnNull(ConfigCobrancaAuto.ColumnNames.EmailRemetente_cca)
-            Else
+            If Not Me.IsColumnNull(ConfigCobrancaAuto.ColumnNames.EmailRemetente_cca) Then
                 objConfigCobrancaAutoInfo.EmailRemetente_cca = Me.EmailRemetente_cca
             End If
             objConfigCobrancaAutoInfo.NaoGerarBoletosDadosIncomp_cca = Me.NaoGerarBoletosDadosIncomp_cca

@@ -546,16 +546,12 @@ Public MustInherit Class _ConfigDatasIdxManutenVendaAuto
             info.DataPlanoIndexador_cdmv = Me.DataPlanoIndexador_cdmv
             ' A null column is not assigned on the Info, and the same holds for NumObe_cdmv
             ' below.
-            If MyBase.IsColumnNull(ColumnNames.NovaDataPlanoIndexador_cdmv) Then
-                MyBase.SetColumnNull(ColumnNames.NovaDataPlanoIndexador_cdmv)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NovaDataPlanoIndexador_cdmv) Then
                 info.NovaDataPlanoIndexador_cdmv = Me.NovaDataPlanoIndexador_cdmv
             End If
             info.Empresa_cdmv = Me.Empresa_cdmv
             info.Obra_cdmv = Me.Obra_cdmv
-            If MyBase.IsColumnNull(ColumnNames.NumObe_cdmv) Then
-                MyBase.SetColumnNull(ColumnNames.NumObe_cdmv)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumObe_cdmv) Then
                 info.NumObe_cdmv = Me.NumObe_cdmv
             End If
         End If

@@ -254,9 +254,7 @@ Partial Public Class _ConfigEmpresas
                 em.Configuracao_cfg = Me.Configuracao_cfg
 
                 ' A null Valor_cfg leaves em.Valor_cfg unset.
-                If Me.IsColumnNull(ColumnNames.Valor_cfg) Then
-                    Me.SetColumnNull(ColumnNames.Valor_cfg)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Valor_cfg) Then
                     em.Valor_cfg = Me.Valor_cfg
 
                 End If

@@ -201,9 +201,7 @@ Partial Public Class _ConfigEnvioAutoIRPFObra
 
 
             ' When the column is NULL, the Info's UltimoAnoEnviado_ceaio is left unset.
-            If MyBase.IsColumnNull("UltimoAnoEnviado_ceaio") Then
-                MyBase.SetColumnNull("UltimoAnoEnviado_ceaio")
-            Else
+            If Not MyBase.IsColumnNull("UltimoAnoEnviado_ceaio") Then
                 objConfigEnvioAutoIRPFObraInfo.UltimoAnoEnviado_ceaio = UltimoAnoEnviado_ceaio
             End If
 

@@ -755,19 +755,13 @@ Public MustInherit Class _ConfigFinanceiroGrupoDeEmpresa
 			objInfo.CasasDecimaisPreco_cfge = Me.CasasDecimaisPreco_cfge
 			' For the three nullable columns, a null leaves the info field at its default instead
 			' of copying a value into it.
-			If MyBase.IsColumnNull("CidadeImpressaoCheque_cfge") then
-				MyBase.SetColumnNull("CidadeImpressaoCheque_cfge")
-			Else
+			If Not MyBase.IsColumnNull("CidadeImpressaoCheque_cfge") Then
 				objInfo.CidadeImpressaoCheque_cfge = Me.CidadeImpressaoCheque_cfge
 			End If
-			If MyBase.IsColumnNull("ImpressoraCheque_cfge") then
-				MyBase.SetColumnNull("ImpressoraCheque_cfge")
-			Else
+			If Not MyBase.IsColumnNull("ImpressoraCheque_cfge") Then
 				objInfo.ImpressoraCheque_cfge = Me.ImpressoraCheque_cfge
 			End If
-			If MyBase.IsColumnNull("PortaComunicaoCheque_cfge") then
-				MyBase.SetColumnNull("PortaComunicaoCheque_cfge")
-			Else
+			If Not MyBase.IsColumnNull("PortaComunicaoCheque_cfge") Then
 				objInfo.PortaComunicaoCheque_cfge = Me.PortaComunicaoCheque_cfge
 			End If
 			objInfo.ImprimirDocFiscalCheque_cfge = Me.ImprimirDocFiscalCheque_cfge

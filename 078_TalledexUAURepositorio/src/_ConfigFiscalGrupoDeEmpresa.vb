@@ -3561,103 +3561,70 @@ Public MustInherit Class _ConfigFiscalGrupoDeEmpresa
                 objConfigFiscalGrupoDeEmpresaInfo.RegimeTributario_cfge =  Me.RegimeTributario_cfge
 
                 ' A null column leaves the matching info member unassigned, so it keeps whatever
-                ' value a new ConfigFiscalGrupoDeEmpresaInfo starts with. The SetColumnNull call
-                ' acts on this entity's own column, which is already null.
-                If Me.IsColumnNull("AliquotaSimples_cfge")  Then
-                    MyBase.SetColumnNull("AliquotaSimples_cfge")
-                Else
+                ' value a new ConfigFiscalGrupoDeEmpresaInfo starts with.
+                If Not Me.IsColumnNull("AliquotaSimples_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.AliquotaSimples_cfge =  Me.AliquotaSimples_cfge
                 End If
 
-                If Me.IsColumnNull("OpcaoSimples_cfge")  Then
-                    MyBase.SetColumnNull("OpcaoSimples_cfge")
-                Else
+                If Not Me.IsColumnNull("OpcaoSimples_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.OpcaoSimples_cfge =  Me.OpcaoSimples_cfge
                 End If
 
-                If Me.IsColumnNull("DataInclusaoSimples_cfge")  Then
-                    MyBase.SetColumnNull("DataInclusaoSimples_cfge")
-                Else
+                If Not Me.IsColumnNull("DataInclusaoSimples_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.DataInclusaoSimples_cfge =  Me.DataInclusaoSimples_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinINSS_cfge")  Then
-                    MyBase.SetColumnNull("ValMinINSS_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinINSS_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinINSS_cfge =  Me.ValMinINSS_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinIRRF_cfge")  Then
-                    MyBase.SetColumnNull("ValMinIRRF_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinIRRF_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinIRRF_cfge =  Me.ValMinIRRF_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinPIS_cfge")  Then
-                    MyBase.SetColumnNull("ValMinPIS_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinPIS_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinPIS_cfge =  Me.ValMinPIS_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinCOFINS_cfge")  Then
-                    MyBase.SetColumnNull("ValMinCOFINS_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinCOFINS_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinCOFINS_cfge =  Me.ValMinCOFINS_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinCSLL_cfge")  Then
-                    MyBase.SetColumnNull("ValMinCSLL_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinCSLL_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinCSLL_cfge =  Me.ValMinCSLL_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinISS_cfge")  Then
-                    MyBase.SetColumnNull("ValMinISS_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinISS_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinISS_cfge =  Me.ValMinISS_cfge
                 End If
 
-                If Me.IsColumnNull("ValMinCSRF_cfge")  Then
-                    MyBase.SetColumnNull("ValMinCSRF_cfge")
-                Else
+                If Not Me.IsColumnNull("ValMinCSRF_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.ValMinCSRF_cfge =  Me.ValMinCSRF_cfge
                 End If
 
                 objConfigFiscalGrupoDeEmpresaInfo.Provisionamento_cfge =  Me.Provisionamento_cfge
 
-                If Me.IsColumnNull("NumApiEntrada_cfge")  Then
-                    MyBase.SetColumnNull("NumApiEntrada_cfge")
-                Else
+                If Not Me.IsColumnNull("NumApiEntrada_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.NumApiEntrada_cfge =  Me.NumApiEntrada_cfge
                 End If
 
-                If Me.IsColumnNull("NumApiSaida_cfge")  Then
-                    MyBase.SetColumnNull("NumApiSaida_cfge")
-                Else
+                If Not Me.IsColumnNull("NumApiSaida_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.NumApiSaida_cfge =  Me.NumApiSaida_cfge
                 End If
 
-                If Me.IsColumnNull("NumApiEntradaServ_cfge")  Then
-                    MyBase.SetColumnNull("NumApiEntradaServ_cfge")
-                Else
+                If Not Me.IsColumnNull("NumApiEntradaServ_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.NumApiEntradaServ_cfge =  Me.NumApiEntradaServ_cfge
                 End If
 
-                If Me.IsColumnNull("NumApiSaidaServ_cfge")  Then
-                    MyBase.SetColumnNull("NumApiSaidaServ_cfge")
-                Else
+                If Not Me.IsColumnNull("NumApiSaidaServ_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.NumApiSaidaServ_cfge =  Me.NumApiSaidaServ_cfge
                 End If
 
-                If Me.IsColumnNull("TipoContribuinteICMS_cfge")  Then
-                    MyBase.SetColumnNull("TipoContribuinteICMS_cfge")
-                Else
+                If Not Me.IsColumnNull("TipoContribuinteICMS_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.TipoContribuinteICMS_cfge =  Me.TipoContribuinteICMS_cfge
                 End If
 
-                If Me.IsColumnNull("CodigoArb_cfge")  Then
-                    MyBase.SetColumnNull("CodigoArb_cfge")
-                Else
+                If Not Me.IsColumnNull("CodigoArb_cfge") Then
                     objConfigFiscalGrupoDeEmpresaInfo.CodigoArb_cfge =  Me.CodigoArb_cfge
                 End If
 

@@ -1805,14 +1805,10 @@ Public MustInherit Class _ConfigGestaoFinImob
             objInfo.TipoParcelaCorrecao_cgfi = Me.TipoParcelaCorrecao_cgfi
             ' A null Frequencia_cgfi or TipoParcelaResidual_cgfi leaves that field of the info
             ' unset.
-            If (Me.IsColumnNull("Frequencia_cgfi")) Then
-                Me.SetColumnNull("Frequencia_cgfi")
-            Else
+            If Not Me.IsColumnNull("Frequencia_cgfi") Then
                 objInfo.Frequencia_cgfi = Me.Frequencia_cgfi
             End If
-            If (Me.IsColumnNull("TipoParcelaResidual_cgfi")) Then
-                Me.SetColumnNull("TipoParcelaResidual_cgfi")
-            Else
+            If Not Me.IsColumnNull("TipoParcelaResidual_cgfi") Then
                 objInfo.TipoParcelaResidual_cgfi = Me.TipoParcelaResidual_cgfi
             End If
             objInfo.GeraCorrecaoAutomatica_cgfi = Me.GeraCorrecaoAutomatica_cgfi

@@ -729,15 +729,11 @@ Public MustInherit Class _ConfigIntegracoes
                      
             ' A null UsrAlt_ci or DataAlt_ci leaves the info field at its default instead of
             ' copying a value.
-            If MyBase.IsColumnNull("UsrAlt_ci") Then
-                MyBase.SetColumnNull("UsrAlt_ci")
-            Else
+            If Not MyBase.IsColumnNull("UsrAlt_ci") Then
                 objConfigIntegracoesInfo.UsrAlt_ci = Me.UsrAlt_ci
             End If
 
-            If MyBase.IsColumnNull("DataAlt_ci") Then
-                MyBase.SetColumnNull("DataAlt_ci")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_ci") Then
                 objConfigIntegracoesInfo.DataAlt_ci = Me.DataAlt_ci
             End If
         End If

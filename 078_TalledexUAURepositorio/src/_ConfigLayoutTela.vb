@@ -1086,9 +1086,7 @@ Public MustInherit Class _ConfigLayoutTela
             objConfigLayoutTelaInfo.Num_CfgLt = Num_CfgLt
             objConfigLayoutTelaInfo.CodTela_CfgLt = CodTela_CfgLt
             objConfigLayoutTelaInfo.Modelo_CfgLt = Modelo_CfgLt
-            If IsColumnNull("UsrConfig_CfgLt") Then
-                MyBase.SetColumnNull("UsrConfig_CfgLt")
-            Else
+            If Not IsColumnNull("UsrConfig_CfgLt") Then
                 objConfigLayoutTelaInfo.UsrConfig_CfgLt = UsrConfig_CfgLt
             End If
 

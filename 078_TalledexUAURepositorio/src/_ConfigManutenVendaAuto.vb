@@ -1549,22 +1549,16 @@ Public MustInherit Class _ConfigManutenVendaAuto
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             objConfigManutenVendaAutoInfo.Num_mva = Me.Num_mva
-            If Me.IsColumnNull(ColumnNames.DataManutencao_mva) Then
-               MyBase.SetColumnNull(ColumnNames.DataManutencao_mva)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataManutencao_mva) Then
                 objConfigManutenVendaAutoInfo.DataManutencao_mva = Me.DataManutencao_mva
             End If
 
             objConfigManutenVendaAutoInfo.Descricao_mva = Me.Descricao_mva
-            If Me.IsColumnNull(ColumnNames.UsrCad_mva) Then
-               MyBase.SetColumnNull(ColumnNames.UsrCad_mva)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_mva) Then
                 objConfigManutenVendaAutoInfo.UsrCad_mva = Me.UsrCad_mva
             End If
 
-            If Me.IsColumnNull(ColumnNames.DataCad_mva) Then
-               MyBase.SetColumnNull(ColumnNames.DataCad_mva)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCad_mva) Then
                 objConfigManutenVendaAutoInfo.DataCad_mva = Me.DataCad_mva
             End If
 

@@ -713,9 +713,7 @@ Public MustInherit Class _ConfigMensPes
 			myInfo.TipoCli_cmp = Me.TipoCli_cmp
 
 			' When Padrao_cmp is null, myInfo.Padrao_cmp is left at its default.
-			If Me.IsColumnNull(ColumnNames.Padrao_cmp) then
-				Me.SetColumnNull(ColumnNames.Padrao_cmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Padrao_cmp) Then
 				myInfo.Padrao_cmp = Me.Padrao_cmp
 			End If
 			myInfo.TextoCont_cmp = Me.TextoCont_cmp

@@ -2176,65 +2176,41 @@ Public MustInherit Class _ConfigNovoPlanoIdxManutenVendaAuto
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.CodIdx_nvpi = Me.CodIdx_nvpi
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.Empresa_nvpi = Me.Empresa_nvpi
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.Obra_nvpi = Me.Obra_nvpi
-			If Me.IsColumnNull("DataInicioVenda_nvpi") Then
-				Me.SetColumnNull("DataInicioVenda_nvpi")
-			Else
+			If Not Me.IsColumnNull("DataInicioVenda_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.DataInicioVenda_nvpi = Me.DataInicioVenda_nvpi
 			End If
-			If Me.IsColumnNull("DataFimVenda_nvpi") Then
-				Me.SetColumnNull("DataFimVenda_nvpi")
-			Else
+			If Not Me.IsColumnNull("DataFimVenda_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.DataFimVenda_nvpi = Me.DataFimVenda_nvpi
 			End If
 			objConfigNovoPlanoIdxManutenVendaAutoInfo.TipoPeriodoIndice_nvpi = Me.TipoPeriodoIndice_nvpi
-			If Me.IsColumnNull("DataInicioIndice_nvpi") Then
-				Me.SetColumnNull("DataInicioIndice_nvpi")
-			Else
+			If Not Me.IsColumnNull("DataInicioIndice_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.DataInicioIndice_nvpi = Me.DataInicioIndice_nvpi
 			End If
-			If Me.IsColumnNull("DataFimIndice_nvpi") Then
-				Me.SetColumnNull("DataFimIndice_nvpi")
-			Else
+			If Not Me.IsColumnNull("DataFimIndice_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.DataFimIndice_nvpi = Me.DataFimIndice_nvpi
 			End If
-			If Me.IsColumnNull("PrazoMesesIndice_nvpi") Then
-				Me.SetColumnNull("PrazoMesesIndice_nvpi")
-			Else
+			If Not Me.IsColumnNull("PrazoMesesIndice_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.PrazoMesesIndice_nvpi = Me.PrazoMesesIndice_nvpi
 			End If
-			If Me.IsColumnNull("AmortParc_nvpi") Then
-				Me.SetColumnNull("AmortParc_nvpi")
-			Else
+			If Not Me.IsColumnNull("AmortParc_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.AmortParc_nvpi = Me.AmortParc_nvpi
 			End If
-			If Me.IsColumnNull("ParcelaPossuiJuros_vnpi") Then
-				Me.SetColumnNull("ParcelaPossuiJuros_vnpi")
-			Else
+			If Not Me.IsColumnNull("ParcelaPossuiJuros_vnpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.ParcelaPossuiJuros_vnpi = Me.ParcelaPossuiJuros_vnpi
 			End If
-			If Me.IsColumnNull("PorcIniJuros_nvpi") Then
-				Me.SetColumnNull("PorcIniJuros_nvpi")
-			Else
+			If Not Me.IsColumnNull("PorcIniJuros_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.PorcIniJuros_nvpi = Me.PorcIniJuros_nvpi
 			End If
-			If Me.IsColumnNull("PorcFimJuros_nvpi") Then
-				Me.SetColumnNull("PorcFimJuros_nvpi")
-			Else
+			If Not Me.IsColumnNull("PorcFimJuros_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.PorcFimJuros_nvpi = Me.PorcFimJuros_nvpi
 			End If
-			If Me.IsColumnNull("DataIniAniversarioContr_nvpi") Then
-				Me.SetColumnNull("DataIniAniversarioContr_nvpi")
-			Else
+			If Not Me.IsColumnNull("DataIniAniversarioContr_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.DataIniAniversarioContr_nvpi = Me.DataIniAniversarioContr_nvpi
 			End If
-			If Me.IsColumnNull("DataFimAniversarioContr_nvpi") Then
-				Me.SetColumnNull("DataFimAniversarioContr_nvpi")
-			Else
+			If Not Me.IsColumnNull("DataFimAniversarioContr_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.DataFimAniversarioContr_nvpi = Me.DataFimAniversarioContr_nvpi
 			End If
-			If Me.IsColumnNull("ObsManutencao_nvpi") Then
-				Me.SetColumnNull("ObsManutencao_nvpi")
-			Else
+			If Not Me.IsColumnNull("ObsManutencao_nvpi") Then
 				objConfigNovoPlanoIdxManutenVendaAutoInfo.ObsManutencao_nvpi = Me.ObsManutencao_nvpi
 			End If
 		End If

@@ -1122,9 +1122,7 @@ End Class
 			info.Empresa_comv = Empresa_comv
 			info.Obra_comv = Obra_comv
 			' A null NumBoe_comv leaves the info's NumBoe_comv unassigned.
-			If (IsColumnNull("NumBoe_comv")) Then
-				Me.SetColumnNull("NumBoe_comv")
-			Else
+			If Not IsColumnNull("NumBoe_comv") Then
 				info.NumBoe_comv = NumBoe_comv
 			End If
 		End If

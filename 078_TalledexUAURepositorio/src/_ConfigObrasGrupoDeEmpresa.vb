@@ -1008,9 +1008,7 @@ Public MustInherit Class _ConfigObrasGrupoDeEmpresa
 	        
 			info.ProjecaoContrato_coge = ProjecaoContrato_coge
 	        
-			If Me.IsColumnNull("ContratosVincPlanejamento_coge") then
-				Me.SetColumnNull("ContratosVincPlanejamento_coge")
-			Else
+			If Not Me.IsColumnNull("ContratosVincPlanejamento_coge") Then
 				info.ContratosVincPlanejamento_coge = ContratosVincPlanejamento_coge
 			End If
 

@@ -938,44 +938,30 @@ Public MustInherit Class _ConfigPadraoEmail
         objConfigPadraoEmailInfo.Num_cpe = Me.Num_cpe
         objConfigPadraoEmailInfo.AssuntoPadrao_cpe = Me.AssuntoPadrao_cpe
         objConfigPadraoEmailInfo.CorpoEmailPadrao_cpe = Me.CorpoEmailPadrao_cpe
-        If MyBase.IsColumnNull("UsrAlt_cpe") Then
-            MyBase.SetColumnNull("UsrAlt_cpe")
-        Else
+        If Not MyBase.IsColumnNull("UsrAlt_cpe") Then
             objConfigPadraoEmailInfo.UsrAlt_cpe = Me.UsrAlt_cpe
         End If
         objConfigPadraoEmailInfo.UsrCad_cpe = Me.UsrCad_cpe
-        If MyBase.IsColumnNull("Empresa_cpe") Then
-            MyBase.SetColumnNull("Empresa_cpe")
-        Else
+        If Not MyBase.IsColumnNull("Empresa_cpe") Then
             objConfigPadraoEmailInfo.Empresa_cpe = Me.Empresa_cpe
         End If
-        If MyBase.IsColumnNull("Obra_cpe") Then
-            MyBase.SetColumnNull("Obra_cpe")
-        Else
+        If Not MyBase.IsColumnNull("Obra_cpe") Then
             objConfigPadraoEmailInfo.Obra_cpe = Me.Obra_cpe
         End If
         objConfigPadraoEmailInfo.Principal_cpe = Me.Principal_cpe
         objConfigPadraoEmailInfo.TipoEmail_cpe = Me.TipoEmail_cpe
         objConfigPadraoEmailInfo.Descr_cpe = Me.Descr_cpe
         objConfigPadraoEmailInfo.DataCad_cpe = Me.DataCad_cpe
-        If MyBase.IsColumnNull("DataAlt_cpe") Then
-            MyBase.SetColumnNull("DataAlt_cpe")
-        Else
+        If Not MyBase.IsColumnNull("DataAlt_cpe") Then
             objConfigPadraoEmailInfo.DataAlt_cpe = Me.DataAlt_cpe
         End If
-        If MyBase.IsColumnNull("EmailRemetenteCorp_cpe") Then
-            MyBase.SetColumnNull("EmailRemetenteCorp_cpe")
-        Else
+        If Not MyBase.IsColumnNull("EmailRemetenteCorp_cpe") Then
             objConfigPadraoEmailInfo.EmailRemetenteCorp_cpe = Me.EmailRemetenteCorp_cpe
         End If
-        If MyBase.IsColumnNull("EmailCco_cpe") Then
-            MyBase.SetColumnNull("EmailCco_cpe")
-        Else
+        If Not MyBase.IsColumnNull("EmailCco_cpe") Then
             objConfigPadraoEmailInfo.EmailCco_cpe = Me.EmailCco_cpe
         End If
-        If MyBase.IsColumnNull("EmailCc_cpe") Then
-            MyBase.SetColumnNull("EmailCc_cpe")
-        Else
+        If Not MyBase.IsColumnNull("EmailCc_cpe") Then
             objConfigPadraoEmailInfo.EmailCc_cpe = Me.EmailCc_cpe
         End If
         

@@ -1110,9 +1110,7 @@ Public MustInherit Class _ConfigPadroesUsuario
 					
 					
 						' When Valor_cfg is NULL, the info's Valor_cfg is left unset.
-						If (IsColumnNull(ColumnNames.Valor_cfg)) Then
-							MyBase.SetColumnNull(ColumnNames.Valor_cfg)
-					   	Else
+						If Not IsColumnNull(ColumnNames.Valor_cfg) Then
 							objConfigPadroesUsuarioInfo.Valor_cfg = Me.Valor_cfg
 					   	End If
 					

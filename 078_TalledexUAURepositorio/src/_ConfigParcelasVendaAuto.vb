@@ -1367,9 +1367,7 @@ Public MustInherit Class _ConfigParcelasVendaAuto
 			objConfigParcelasVendaAutoInfo.Obra_cpva = Me.Obra_cpva
 			' A null NumObe_cpva is not copied, so the info object keeps its own default for that
 			' field.
-			If Me.IsColumnNull("NumObe_cpva") Then
-				Me.SetColumnNull("NumObe_cpva")
-			Else
+			If Not Me.IsColumnNull("NumObe_cpva") Then
 				objConfigParcelasVendaAutoInfo.NumObe_cpva = Me.NumObe_cpva					
 			End If	
 				

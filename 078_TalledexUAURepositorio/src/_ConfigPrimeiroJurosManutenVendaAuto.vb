@@ -631,14 +631,10 @@ Public MustInherit Class _ConfigPrimeiroJurosManutenVendaAuto
 			config.Empresa_cjmv = me.Empresa_cjmv
 			config.Obra_cjmv = me.Obra_cjmv
 			' Null columns are not copied, so the matching info fields keep their defaults.
-			If MyBase.IsColumnNull("NumObe_cjmv") Then
-				MyBase.SetColumnNull("NumObe_cjmv")
-			Else
+			If Not MyBase.IsColumnNull("NumObe_cjmv") Then
 				config.NumObe_cjmv = me.NumObe_cjmv
 			End If		
-			If MyBase.IsColumnNull("NovaDataPrimeiroJuros_cjmv") Then
-				MyBase.SetColumnNull("NovaDataPrimeiroJuros_cjmv")
-			Else
+			If Not MyBase.IsColumnNull("NovaDataPrimeiroJuros_cjmv") Then
 				config.NovaDataPrimeiroJuros_cjmv = me.NovaDataPrimeiroJuros_cjmv
 			End If		
         End If

@@ -1947,14 +1947,10 @@ End Sub
 			objConfigReconhecimentoJurosObraInfo.Conta_crjo = Conta_crjo
 			' When a destination column is null, the matching field on the info object is left
 			' unset, so the caller sees its default.
-			If Me.IsColumnNull(ColumnNames.EmpresaVendaDestino_crjo) Then
-				 Me.SetColumnNull(ColumnNames.EmpresaVendaDestino_crjo)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.EmpresaVendaDestino_crjo) Then
 				objConfigReconhecimentoJurosObraInfo.EmpresaVendaDestino_crjo = EmpresaVendaDestino_crjo
 			End If
-			If Me.IsColumnNull(ColumnNames.ObraVendaDestino_crjo) Then
-				 Me.SetColumnNull(ColumnNames.ObraVendaDestino_crjo)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ObraVendaDestino_crjo) Then
 				objConfigReconhecimentoJurosObraInfo.ObraVendaDestino_crjo = ObraVendaDestino_crjo
 			End If
 			objConfigReconhecimentoJurosObraInfo.NumMvenMvObr_crjo = NumMvenMvObr_crjo

@@ -1162,9 +1162,7 @@ Dim objFilho as New ConfigSGQGrupoDeEmpresa
                     
             ' When the column is null, the info object's field is left at its default instead
             ' of being copied.
-            If Me.IsColumnNull("GerarComentAltPessoa_csep") Then
-                MyBase.SetColumnNull("GerarComentAltPessoa_csep")
-            Else
+            If Not Me.IsColumnNull("GerarComentAltPessoa_csep") Then
                 reg.GerarComentAltPessoa_csep = GerarComentAltPessoa_csep
             End If
             reg.FVS_csep = FVS_csep

@@ -411,24 +411,18 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
         MyInfoData.EmpresaEscr_cspc = EmpresaEscr_cspc
         MyInfoData.Tributacao_cspc = Tributacao_cspc
         ' Null columns are not copied, so the returned info keeps its own default for them.
-        If IsColumnNull("Escrituracao_cspc") Then
-            SetColumnNull("Escrituracao_cspc")
-        Else
+        If Not IsColumnNull("Escrituracao_cspc") Then
             MyInfoData.Escrituracao_cspc = Escrituracao_cspc
         End If
         MyInfoData.BuscarReceita_cspc = BuscarReceita_cspc
         MyInfoData.AtividadePreponderante_cspc = AtividadePreponderante_cspc
         MyInfoData.IncidenciaTributaria_cspc = IncidenciaTributaria_cspc
-        If IsColumnNull("IndicadorSituacao_cspc") Then
-            SetColumnNull("IndicadorSituacao_cspc")
-        Else
+        If Not IsColumnNull("IndicadorSituacao_cspc") Then
             MyInfoData.IndicadorSituacao_cspc = IndicadorSituacao_cspc
         End If
         MyInfoData.ApropriacaoCreditos_cspc = ApropriacaoCreditos_cspc
         MyInfoData.NaturezaJuridica_cspc = NaturezaJuridica_cspc
-        If IsColumnNull("TipoContribuicao_cspc") Then
-            SetColumnNull("TipoContribuicao_cspc")
-        Else
+        If Not IsColumnNull("TipoContribuicao_cspc") Then
             MyInfoData.TipoContribuicao_cspc = TipoContribuicao_cspc
         End If
         MyInfoData.PossuiParceiro_cspc = PossuiParceiro_cspc
@@ -436,82 +430,54 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
         MyInfoData.ParticipaDespesa_cspc = ParticipaDespesa_cspc
         MyInfoData.PorcParceria_cspc = PorcParceria_cspc
         MyInfoData.GerarReceitaFutura_cspc = GerarReceitaFutura_cspc
-        If IsColumnNull("ApuracaoReceitaBruta_cspc") Then
-            SetColumnNull("ApuracaoReceitaBruta_cspc")
-        Else
+        If Not IsColumnNull("ApuracaoReceitaBruta_cspc") Then
             MyInfoData.ApuracaoReceitaBruta_cspc = ApuracaoReceitaBruta_cspc
         End If
-        If IsColumnNull("CodigoReceita_cspc") Then
-            SetColumnNull("CodigoReceita_cspc")
-        Else
+        If Not IsColumnNull("CodigoReceita_cspc") Then
             MyInfoData.CodigoReceita_cspc = CodigoReceita_cspc
         End If
         MyInfoData.AtivoInat_cspc = AtivoInat_cspc
         MyInfoData.DataCad_cspc = DataCad_cspc
         MyInfoData.UsrCad_cspc = UsrCad_cspc
-        If IsColumnNull("Anexos_cspc") Then
-            SetColumnNull("Anexos_cspc")
-        Else
+        If Not IsColumnNull("Anexos_cspc") Then
             MyInfoData.Anexos_cspc = Anexos_cspc
         End If
-        If IsColumnNull("PeriodoApuracao_cspc") Then
-            SetColumnNull("PeriodoApuracao_cspc")
-        Else
+        If Not IsColumnNull("PeriodoApuracao_cspc") Then
             MyInfoData.PeriodoApuracao_cspc = PeriodoApuracao_cspc
         End If
-        If IsColumnNull("PercentualCisao_cspc") Then
-            SetColumnNull("PercentualCisao_cspc")
-        Else
+        If Not IsColumnNull("PercentualCisao_cspc") Then
             MyInfoData.PercentualCisao_cspc = PercentualCisao_cspc
         End If
-        If IsColumnNull("DataSituacaoEspecial_cspc") Then
-            SetColumnNull("DataSituacaoEspecial_cspc")
-        Else
+        If Not IsColumnNull("DataSituacaoEspecial_cspc") Then
             MyInfoData.DataSituacaoEspecial_cspc = DataSituacaoEspecial_cspc
         End If
-        If IsColumnNull("EstimativaLucroRealAnual_cspc") Then
-            SetColumnNull("EstimativaLucroRealAnual_cspc")
-        Else
+        If Not IsColumnNull("EstimativaLucroRealAnual_cspc") Then
             MyInfoData.EstimativaLucroRealAnual_cspc = EstimativaLucroRealAnual_cspc
         End If
         MyInfoData.PorcAliqIRPJ_cspc = PorcAliqIRPJ_cspc
         MyInfoData.PorcAliqCSLL_cspc = PorcAliqCSLL_cspc
         MyInfoData.ValLimiteAdicIRPJ_cspc = ValLimiteAdicIRPJ_cspc
         MyInfoData.PorcAliqAdicIRPJ_cspc = PorcAliqAdicIRPJ_cspc
-        If IsColumnNull("CodigoCmf_cspc") Then
-            SetColumnNull("CodigoCmf_cspc")
-        Else
+        If Not IsColumnNull("CodigoCmf_cspc") Then
             MyInfoData.CodigoCmf_cspc = CodigoCmf_cspc
         End If
         MyInfoData.Padrao_cspc = Padrao_cspc
-        If IsColumnNull("CapIRRFRetido_cspc") Then
-            SetColumnNull("CapIRRFRetido_cspc")
-        Else
+        If Not IsColumnNull("CapIRRFRetido_cspc") Then
             MyInfoData.CapIRRFRetido_cspc = CapIRRFRetido_cspc
         End If
-        If IsColumnNull("CapIRPJTotal_cspc") Then
-            SetColumnNull("CapIRPJTotal_cspc")
-        Else
+        If Not IsColumnNull("CapIRPJTotal_cspc") Then
             MyInfoData.CapIRPJTotal_cspc = CapIRPJTotal_cspc
         End If
-        If IsColumnNull("CapIRPJCredito_cspc") Then
-            SetColumnNull("CapIRPJCredito_cspc")
-        Else
+        If Not IsColumnNull("CapIRPJCredito_cspc") Then
             MyInfoData.CapIRPJCredito_cspc = CapIRPJCredito_cspc
         End If
-        If IsColumnNull("CapCSLLRetida_cspc") Then
-            SetColumnNull("CapCSLLRetida_cspc")
-        Else
+        If Not IsColumnNull("CapCSLLRetida_cspc") Then
             MyInfoData.CapCSLLRetida_cspc = CapCSLLRetida_cspc
         End If
-        If IsColumnNull("CapCSLLTotal_cspc") Then
-            SetColumnNull("CapCSLLTotal_cspc")
-        Else
+        If Not IsColumnNull("CapCSLLTotal_cspc") Then
             MyInfoData.CapCSLLTotal_cspc = CapCSLLTotal_cspc
         End If
-        If IsColumnNull("CapCSLLCredito_cspc") Then
-            SetColumnNull("CapCSLLCredito_cspc")
-        Else
+        If Not IsColumnNull("CapCSLLCredito_cspc") Then
             MyInfoData.CapCSLLCredito_cspc = CapCSLLCredito_cspc
         End If
         Return MyInfoData

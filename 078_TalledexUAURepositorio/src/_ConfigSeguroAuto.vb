@@ -1428,9 +1428,7 @@ Public MustInherit Class _ConfigSeguroAuto
             objInfo.RefDataCalcMes_csa = RefDataCalcMes_csa
             objInfo.Competencia_csa = Competencia_csa
             objInfo.TipoVenc_csa = TipoVenc_csa
-            If Me.IsColumnNull("PeriodoInadipIni_csa") Then
-                Me.SetColumnNull("PeriodoInadipIni_csa")
-            Else
+            If Not Me.IsColumnNull("PeriodoInadipIni_csa") Then
                 ' For nullable columns the info value is assigned only when the current row holds
                 ' one.
                 objInfo.PeriodoInadipIni_csa = PeriodoInadipIni_csa
@@ -1438,17 +1436,13 @@ Public MustInherit Class _ConfigSeguroAuto
 
             objInfo.UsrCad_csa = UsrCad_csa
             objInfo.DataCad_csa = DataCad_csa
-            If Me.IsColumnNull("PeriodoInadipFim_csa") Then
-                Me.SetColumnNull("PeriodoInadipFim_csa")
-            Else
+            If Not Me.IsColumnNull("PeriodoInadipFim_csa") Then
                 objInfo.PeriodoInadipFim_csa = PeriodoInadipFim_csa
             End If
 
             objInfo.TipoFiltroInadip_csa = TipoFiltroInadip_csa
             objInfo.DiaExecProUau_csa = DiaExecProUau_csa
-            If Me.IsColumnNull("BuscarVendaQuitada_csa") Then
-                Me.SetColumnNull("BuscarVendaQuitada_csa")
-            Else
+            If Not Me.IsColumnNull("BuscarVendaQuitada_csa") Then
                 objInfo.BuscarVendaQuitada_csa = BuscarVendaQuitada_csa
             End If
 

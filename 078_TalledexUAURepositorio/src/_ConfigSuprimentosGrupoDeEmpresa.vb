@@ -2655,51 +2655,32 @@ End Class
        objConfigSuprimentosGrupoDeEmpresaInfo.ImprimirEspecPedidoCompra_csge = ImprimirEspecPedidoCompra_csge
        objConfigSuprimentosGrupoDeEmpresaInfo.ImprimirEmailUsuarioOC_csge = ImprimirEmailUsuarioOC_csge
        ' A null column is left unassigned in the result, so the info keeps its own default for
-       ' that member. The SetColumnNull call acts on this entity's column, not on the returned
-       ' object.
-       If Me.IsColumnNull(ColumnNames.EmailSuprimentos_csge) Then
-         Me.SetColumnNull(ColumnNames.EmailSuprimentos_csge)
-       Else
+       ' that member.
+       If Not Me.IsColumnNull(ColumnNames.EmailSuprimentos_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.EmailSuprimentos_csge = EmailSuprimentos_csge
        End If
-       If Me.IsColumnNull(ColumnNames.TituloPedido_csge) Then
-         Me.SetColumnNull(ColumnNames.TituloPedido_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.TituloPedido_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.TituloPedido_csge = TituloPedido_csge
        End If
-       If Me.IsColumnNull(ColumnNames.TituloOrdemCompra_csge) Then
-         Me.SetColumnNull(ColumnNames.TituloOrdemCompra_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.TituloOrdemCompra_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.TituloOrdemCompra_csge = TituloOrdemCompra_csge
        End If
-       If Me.IsColumnNull(ColumnNames.TituloMapaCotacao_csge) Then
-         Me.SetColumnNull(ColumnNames.TituloMapaCotacao_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.TituloMapaCotacao_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.TituloMapaCotacao_csge = TituloMapaCotacao_csge
        End If
-       If Me.IsColumnNull(ColumnNames.TituloOrdemServico_csge) Then
-         Me.SetColumnNull(ColumnNames.TituloOrdemServico_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.TituloOrdemServico_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.TituloOrdemServico_csge = TituloOrdemServico_csge
        End If
-       If Me.IsColumnNull(ColumnNames.ObsOrdemCompraEmpresa_csge) Then
-         Me.SetColumnNull(ColumnNames.ObsOrdemCompraEmpresa_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.ObsOrdemCompraEmpresa_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.ObsOrdemCompraEmpresa_csge = ObsOrdemCompraEmpresa_csge
        End If
-       If Me.IsColumnNull(ColumnNames.ObsOrdemCompraFornec_csge) Then
-         Me.SetColumnNull(ColumnNames.ObsOrdemCompraFornec_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.ObsOrdemCompraFornec_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.ObsOrdemCompraFornec_csge = ObsOrdemCompraFornec_csge
        End If
-       If Me.IsColumnNull(ColumnNames.ObsOrdemServicoEmpresa_csge) Then
-         Me.SetColumnNull(ColumnNames.ObsOrdemServicoEmpresa_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.ObsOrdemServicoEmpresa_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.ObsOrdemServicoEmpresa_csge = ObsOrdemServicoEmpresa_csge
        End If
-       If Me.IsColumnNull(ColumnNames.ObsOrdemServiceFornec_csge) Then
-         Me.SetColumnNull(ColumnNames.ObsOrdemServiceFornec_csge)
-       Else
+       If Not Me.IsColumnNull(ColumnNames.ObsOrdemServiceFornec_csge) Then
        objConfigSuprimentosGrupoDeEmpresaInfo.ObsOrdemServiceFornec_csge = ObsOrdemServiceFornec_csge
        End If					
      End If

@@ -890,44 +890,28 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
         If (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso (Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objConfigSuprimentosGruposDeObraInfo.CodGrpObra_csgo = Me.CodGrpObra_csgo
             objConfigSuprimentosGruposDeObraInfo.TipoOrdemCompra_csgo = Me.TipoOrdemCompra_csgo
-            If IsColumnNull(ColumnNames.EnderecoEntrega_csgo) Then
-                Me.SetColumnNull(ColumnNames.EnderecoEntrega_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.EnderecoEntrega_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.EnderecoEntrega_csgo = Me.EnderecoEntrega_csgo
             End If
-            If IsColumnNull(ColumnNames.EnderecoFaturamento_csgo) Then
-                Me.SetColumnNull(ColumnNames.EnderecoFaturamento_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.EnderecoFaturamento_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.EnderecoFaturamento_csgo = Me.EnderecoFaturamento_csgo
             End If
-            If IsColumnNull(ColumnNames.CodEmpPag_csgo) Then
-                Me.SetColumnNull(ColumnNames.CodEmpPag_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.CodEmpPag_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.CodEmpPag_csgo = Me.CodEmpPag_csgo
             End If
-            If IsColumnNull(ColumnNames.CodEmpFat_csgo) Then
-                Me.SetColumnNull(ColumnNames.CodEmpFat_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.CodEmpFat_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.CodEmpFat_csgo = Me.CodEmpFat_csgo
             End If
-            If IsColumnNull(ColumnNames.ObservacaoFornecedor_csgo) Then
-                Me.SetColumnNull(ColumnNames.ObservacaoFornecedor_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.ObservacaoFornecedor_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.ObservacaoFornecedor_csgo = Me.ObservacaoFornecedor_csgo
             End If
-            If IsColumnNull(ColumnNames.PorcTolEntrega_csgo) Then
-                Me.SetColumnNull(ColumnNames.PorcTolEntrega_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.PorcTolEntrega_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.PorcTolEntrega_csgo = Me.PorcTolEntrega_csgo
             End If
-            If IsColumnNull(ColumnNames.PorcTolEntregaPreco_csgo) Then
-                Me.SetColumnNull(ColumnNames.PorcTolEntregaPreco_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.PorcTolEntregaPreco_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.PorcTolEntregaPreco_csgo = Me.PorcTolEntregaPreco_csgo
             End If
-            If IsColumnNull(ColumnNames.PorcTolEntregaPrecoReducao_csgo) Then
-                Me.SetColumnNull(ColumnNames.PorcTolEntregaPrecoReducao_csgo)
-            Else
+            If Not IsColumnNull(ColumnNames.PorcTolEntregaPrecoReducao_csgo) Then
                 objConfigSuprimentosGruposDeObraInfo.PorcTolEntregaPrecoReducao_csgo = Me.PorcTolEntregaPrecoReducao_csgo
             End If
             objConfigSuprimentosGruposDeObraInfo.InformarLocInsumo_csgo = Me.InformarLocInsumo_csgo

@@ -1665,27 +1665,19 @@ Public MustInherit Class _ConfigTributacao
 
             ' Nullable numeric columns that are null in the row are left unassigned on the
             ' returned object.
-            If (Me.IsColumnNull(ConfigTributacao.ColumnNames.AliqBaseCSLL_ctrib)) Then
-                Me.SetColumnNull(ConfigTributacao.ColumnNames.AliqBaseCSLL_ctrib)
-            Else
+            If Not Me.IsColumnNull(ConfigTributacao.ColumnNames.AliqBaseCSLL_ctrib) Then
                 objConfigTributacaoInfo.AliqBaseCSLL_ctrib = Me.AliqBaseCSLL_ctrib
             End If
 
-            If (Me.IsColumnNull(ConfigTributacao.ColumnNames.AliqBaseIR_ctrib)) Then
-                Me.SetColumnNull(ConfigTributacao.ColumnNames.AliqBaseIR_ctrib)
-            Else
+            If Not Me.IsColumnNull(ConfigTributacao.ColumnNames.AliqBaseIR_ctrib) Then
                 objConfigTributacaoInfo.AliqBaseIR_ctrib = Me.AliqBaseIR_ctrib
             End If
 
-            If (Me.IsColumnNull(ConfigTributacao.ColumnNames.LimiteExcedenteIR_ctrib)) Then
-                Me.SetColumnNull(ConfigTributacao.ColumnNames.LimiteExcedenteIR_ctrib)
-            Else
+            If Not Me.IsColumnNull(ConfigTributacao.ColumnNames.LimiteExcedenteIR_ctrib) Then
                 objConfigTributacaoInfo.LimiteExcedenteIR_ctrib = Me.LimiteExcedenteIR_ctrib
             End If
 
-            If (Me.IsColumnNull(ConfigTributacao.ColumnNames.AliqExcedenteIR_ctrib)) Then
-                Me.SetColumnNull(ConfigTributacao.ColumnNames.AliqExcedenteIR_ctrib)
-            Else
+            If Not Me.IsColumnNull(ConfigTributacao.ColumnNames.AliqExcedenteIR_ctrib) Then
                 objConfigTributacaoInfo.AliqExcedenteIR_ctrib = Me.AliqExcedenteIR_ctrib
             End If
 

@@ -420,15 +420,10 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
             objConfigVendasGrupoDeEmpresaInfo.OcultarTotalExtrato_cvge = OcultarTotalExtrato_cvge
             objConfigVendasGrupoDeEmpresaInfo.OcultarContratoExtrato_cvge = OcultarContratoExtrato_cvge
             ' A null column is not copied, so the Info keeps its initial value for it.
-            ' SetColumnNull here marks the column on the current row, which is already null.
-            If Me.IsColumnNull("FreqPadraoVendaRapida_cvge") Then
-                Me.SetColumnNull("FreqPadraoVendaRapida_cvge")
-            Else
+            If Not Me.IsColumnNull("FreqPadraoVendaRapida_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.FreqPadraoVendaRapida_cvge = FreqPadraoVendaRapida_cvge
             End If
-            If Me.IsColumnNull("MesesAlterarRespTributos_cvge") Then
-                Me.SetColumnNull("MesesAlterarRespTributos_cvge")
-            Else
+            If Not Me.IsColumnNull("MesesAlterarRespTributos_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.MesesAlterarRespTributos_cvge = MesesAlterarRespTributos_cvge
             End If
             objConfigVendasGrupoDeEmpresaInfo.AlcadaAprovRenegociacao_cvge = AlcadaAprovRenegociacao_cvge
@@ -436,30 +431,20 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
             objConfigVendasGrupoDeEmpresaInfo.NaoUtilizarAprovacaoMntVendas_cvge = NaoUtilizarAprovacaoMntVendas_cvge
             objConfigVendasGrupoDeEmpresaInfo.PermitirBoletoRenegociadoWeb_cvge = PermitirBoletoRenegociadoWeb_cvge
             objConfigVendasGrupoDeEmpresaInfo.DescMoraAlteracaoVencBol_cvge = DescMoraAlteracaoVencBol_cvge
-            If Me.IsColumnNull("PorcentDescMulta_cvge") Then
-                Me.SetColumnNull("PorcentDescMulta_cvge")
-            Else
+            If Not Me.IsColumnNull("PorcentDescMulta_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.PorcentDescMulta_cvge = PorcentDescMulta_cvge
             End If
-            If Me.IsColumnNull("PorcentDescJuros_cvge") Then
-                Me.SetColumnNull("PorcentDescJuros_cvge")
-            Else
+            If Not Me.IsColumnNull("PorcentDescJuros_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.PorcentDescJuros_cvge = PorcentDescJuros_cvge
             End If
-            If Me.IsColumnNull("DiasParaDescAposVencimento_cvge") Then
-                Me.SetColumnNull("DiasParaDescAposVencimento_cvge")
-            Else
+            If Not Me.IsColumnNull("DiasParaDescAposVencimento_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.DiasParaDescAposVencimento_cvge = DiasParaDescAposVencimento_cvge
             End If
-            If Me.IsColumnNull("DiasCarenciaDescBoletoAvulso_cvge") Then
-                Me.SetColumnNull("DiasCarenciaDescBoletoAvulso_cvge")
-            Else
+            If Not Me.IsColumnNull("DiasCarenciaDescBoletoAvulso_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.DiasCarenciaDescBoletoAvulso_cvge = DiasCarenciaDescBoletoAvulso_cvge
             End If
             objConfigVendasGrupoDeEmpresaInfo.ControlarDiasCarenciaDesconto_cvge = ControlarDiasCarenciaDesconto_cvge
-            If Me.IsColumnNull("NumCampanhaDesconto_cvge") Then
-                Me.SetColumnNull("NumCampanhaDesconto_cvge")
-            Else
+            If Not Me.IsColumnNull("NumCampanhaDesconto_cvge") Then
                 objConfigVendasGrupoDeEmpresaInfo.NumCampanhaDesconto_cvge = NumCampanhaDesconto_cvge
             End If
         End If

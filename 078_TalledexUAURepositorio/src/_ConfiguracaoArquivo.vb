@@ -1424,19 +1424,13 @@ Public MustInherit Class _ConfiguracaoArquivo
             objConfiguracaoArquivoInfo.UsrCad_cfga = Me.UsrCad_cfga
             ' A null DataAlt_cfga, UsrAlt_cfga or Banco_cfga leaves the info's field at its
             ' default instead of copying a value.
-            If Me.IsColumnNull("DataAlt_cfga") Then
-                Me.SetColumnNull("DataAlt_cfga")
-            Else
+            If Not Me.IsColumnNull("DataAlt_cfga") Then
                 objConfiguracaoArquivoInfo.DataAlt_cfga = Me.DataAlt_cfga
             End If
-            If Me.IsColumnNull("UsrAlt_cfga") Then
-                Me.SetColumnNull("UsrAlt_cfga")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_cfga") Then
                 objConfiguracaoArquivoInfo.UsrAlt_cfga = Me.UsrAlt_cfga
             End If
-            If Me.IsColumnNull("Banco_cfga") Then
-                Me.SetColumnNull("Banco_cfga")
-            Else
+            If Not Me.IsColumnNull("Banco_cfga") Then
                 objConfiguracaoArquivoInfo.Banco_cfga = Me.Banco_cfga
             End If
             objConfiguracaoArquivoInfo.Ativo_cfga = Me.Ativo_cfga

@@ -1244,21 +1244,15 @@ Dim strColuna As String = ""
             objConfiguracaoEmailInfo.ServidorSmtp_ConfEm = Me.ServidorSmtp_ConfEm
             ' For a null column the matching info property is left at its default rather than
             ' given a value.
-            If IsColumnNull("PortaSMTP_ConfEm") Then
-                SetColumnNull("PortaSMTP_ConfEm")
-            Else
+            If Not IsColumnNull("PortaSMTP_ConfEm") Then
                 objConfiguracaoEmailInfo.PortaSMTP_ConfEm = Me.PortaSMTP_ConfEm
             End If
 
-            If IsColumnNull("IPProxy_ConfEm") Then
-                SetColumnNull("IPProxy_ConfEm")
-            Else
+            If Not IsColumnNull("IPProxy_ConfEm") Then
                 objConfiguracaoEmailInfo.IPProxy_ConfEm = Me.IPProxy_ConfEm
             End If
 
-            If IsColumnNull("PortaProxy_ConfEm") Then
-                SetColumnNull("PortaProxy_ConfEm")
-            Else
+            If Not IsColumnNull("PortaProxy_ConfEm") Then
                 objConfiguracaoEmailInfo.PortaProxy_ConfEm = Me.PortaProxy_ConfEm
             End If
             objConfiguracaoEmailInfo.UsrAlt_ConfEm = Me.UsrAlt_ConfEm

@@ -2619,19 +2619,13 @@ End Sub
 		objContaTributoParcelaInfo.Pagador_ctp = Pagador_ctp
 			' For the three nullable columns a null leaves the info field unset, instead of being
 			' read through the typed property.
-			If Me.IsColumnNull("EmpresaProc_ctp") Then
-				Me.SetColumnNull("EmpresaProc_ctp")
-			Else
+			If Not Me.IsColumnNull("EmpresaProc_ctp") Then
 				objContaTributoParcelaInfo.EmpresaProc_ctp = EmpresaProc_ctp
 			End If
-			If Me.IsColumnNull("ObraProc_ctp") Then
-				Me.SetColumnNull("ObraProc_ctp")
-			Else
+			If Not Me.IsColumnNull("ObraProc_ctp") Then
 				objContaTributoParcelaInfo.ObraProc_ctp = ObraProc_ctp
 			End If
-			If Me.IsColumnNull("NumProc_ctp") Then
-				Me.SetColumnNull("NumProc_ctp")
-			Else
+			If Not Me.IsColumnNull("NumProc_ctp") Then
 				objContaTributoParcelaInfo.NumProc_ctp = NumProc_ctp
 			End If
 

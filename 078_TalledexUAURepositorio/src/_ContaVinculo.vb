@@ -1885,16 +1885,12 @@ Inherits SqlClientEntity
 			Info.DataCad_cv = Me.DataCad_cv
             ' A NULL UsrExc_cv leaves Info.UsrExc_cv unset. Reading it through the typed property
             ' is skipped.
-            If MyBase.IsColumnNull(_ContaVinculo.ColumnNames.UsrExc_cv) Then
-                 MyBase.SetColumnNull(_ContaVinculo.ColumnNames.UsrExc_cv)
-			Else
+            If Not MyBase.IsColumnNull(_ContaVinculo.ColumnNames.UsrExc_cv) Then
 				Info.UsrExc_cv = Me.UsrExc_cv
 			End If
             ' A NULL DataExc_cv leaves Info.DataExc_cv at its default Date instead of reading the
             ' field.
-            If MyBase.IsColumnNull(_ContaVinculo.ColumnNames.DataExc_cv) Then
-                 MyBase.SetColumnNull(_ContaVinculo.ColumnNames.DataExc_cv)
-			Else
+            If Not MyBase.IsColumnNull(_ContaVinculo.ColumnNames.DataExc_cv) Then
 				Info.DataExc_cv = Me.DataExc_cv
 			End If
 		End If

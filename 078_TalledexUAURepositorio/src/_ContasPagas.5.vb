@@ -173,245 +173,164 @@ Partial Public MustInherit Class _ContasPagas
             objContasPagasInfo.CodForn_Pag = CodForn_Pag
 
             ' The same pattern applies to each nullable column below. The typed property is read
-            ' only when the column holds a value. On null, the info property keeps its default and
-            ' SetColumnNull is called for that column name.
-            If IsColumnNull("Conta_Pag") Then
-                SetColumnNull("Conta_Pag")
-            Else
+            ' only when the column holds a value. On null, the info property keeps its default.
+            If Not IsColumnNull("Conta_Pag") Then
                 objContasPagasInfo.Conta_Pag = Conta_Pag
             End If
 
-            If IsColumnNull("User_Pag") Then
-                SetColumnNull("User_Pag")
-            Else
+            If Not IsColumnNull("User_Pag") Then
                 objContasPagasInfo.User_Pag = User_Pag
             End If
 
-            If IsColumnNull("DataProc_Pag") Then
-                SetColumnNull("DataProc_Pag")
-            Else
+            If Not IsColumnNull("DataProc_Pag") Then
                 objContasPagasInfo.DataProc_Pag = DataProc_Pag
             End If
 
-            If IsColumnNull("TipoProc_Pag") Then
-                SetColumnNull("TipoProc_Pag")
-            Else
+            If Not IsColumnNull("TipoProc_Pag") Then
                 objContasPagasInfo.TipoProc_Pag = TipoProc_Pag
             End If
 
-            If IsColumnNull("DataEmissao_Pag") Then
-                SetColumnNull("DataEmissao_Pag")
-            Else
+            If Not IsColumnNull("DataEmissao_Pag") Then
                 objContasPagasInfo.DataEmissao_Pag = DataEmissao_Pag
             End If
 
-            If IsColumnNull("ValorProc_Pag") Then
-                SetColumnNull("ValorProc_Pag")
-            Else
+            If Not IsColumnNull("ValorProc_Pag") Then
                 objContasPagasInfo.ValorProc_Pag = ValorProc_Pag
             End If
 
-            If IsColumnNull("ProvisaoProc_Pag") Then
-                SetColumnNull("ProvisaoProc_Pag")
-            Else
+            If Not IsColumnNull("ProvisaoProc_Pag") Then
                 objContasPagasInfo.ProvisaoProc_Pag = ProvisaoProc_Pag
             End If
 
-            If IsColumnNull("DocFiscal_Pag") Then
-                SetColumnNull("DocFiscal_Pag")
-            Else
+            If Not IsColumnNull("DocFiscal_Pag") Then
                 objContasPagasInfo.DocFiscal_Pag = DocFiscal_Pag
             End If
 
-            If IsColumnNull("Status_Pag") Then
-                SetColumnNull("Status_Pag")
-            Else
+            If Not IsColumnNull("Status_Pag") Then
                 objContasPagasInfo.Status_Pag = Status_Pag
             End If
 
-            If IsColumnNull("PrioProc_Pag") Then
-                SetColumnNull("PrioProc_Pag")
-            Else
+            If Not IsColumnNull("PrioProc_Pag") Then
                 objContasPagasInfo.PrioProc_Pag = PrioProc_Pag
             End If
 
-            If IsColumnNull("UsrConfDt_Pag") Then
-                SetColumnNull("UsrConfDt_Pag")
-            Else
+            If Not IsColumnNull("UsrConfDt_Pag") Then
                 objContasPagasInfo.UsrConfDt_Pag = UsrConfDt_Pag
             End If
 
-            If IsColumnNull("UsrConfVl_Pag") Then
-                SetColumnNull("UsrConfVl_Pag")
-            Else
+            If Not IsColumnNull("UsrConfVl_Pag") Then
                 objContasPagasInfo.UsrConfVl_Pag = UsrConfVl_Pag
             End If
 
-            If IsColumnNull("UsrConfQdade_Pag") Then
-                SetColumnNull("UsrConfQdade_Pag")
-            Else
+            If Not IsColumnNull("UsrConfQdade_Pag") Then
                 objContasPagasInfo.UsrConfQdade_Pag = UsrConfQdade_Pag
             End If
 
-            If IsColumnNull("ConfProc_Pag") Then
-                SetColumnNull("ConfProc_Pag")
-            Else
+            If Not IsColumnNull("ConfProc_Pag") Then
                 objContasPagasInfo.ConfProc_Pag = ConfProc_Pag
             End If
 
-            If IsColumnNull("TipoChq_Pag") Then
-                SetColumnNull("TipoChq_Pag")
-            Else
+            If Not IsColumnNull("TipoChq_Pag") Then
                 objContasPagasInfo.TipoChq_Pag = TipoChq_Pag
             End If
 
-            If IsColumnNull("ChqNome_Pag") Then
-                SetColumnNull("ChqNome_Pag")
-            Else
+            If Not IsColumnNull("ChqNome_Pag") Then
                 objContasPagasInfo.ChqNome_Pag = ChqNome_Pag
             End If
 
-            If IsColumnNull("AcrescParc_Pag") Then
-                SetColumnNull("AcrescParc_Pag")
-            Else
+            If Not IsColumnNull("AcrescParc_Pag") Then
                 objContasPagasInfo.AcrescParc_Pag = AcrescParc_Pag
             End If
 
-            If IsColumnNull("DescParc_Pag") Then
-                SetColumnNull("DescParc_Pag")
-            Else
+            If Not IsColumnNull("DescParc_Pag") Then
                 objContasPagasInfo.DescParc_Pag = DescParc_Pag
             End If
 
-            If IsColumnNull("IntExt_Pag") Then
-                SetColumnNull("IntExt_Pag")
-            Else
+            If Not IsColumnNull("IntExt_Pag") Then
                 objContasPagasInfo.IntExt_Pag = IntExt_Pag
             End If
 
-            If IsColumnNull("ObrFiscal_Pag") Then
-                SetColumnNull("ObrFiscal_Pag")
-            Else
+            If Not IsColumnNull("ObrFiscal_Pag") Then
                 objContasPagasInfo.ObrFiscal_Pag = ObrFiscal_Pag
             End If
 
-            If IsColumnNull("DataConfDt_Pag") Then
-                SetColumnNull("DataConfDt_Pag")
-            Else
+            If Not IsColumnNull("DataConfDt_Pag") Then
                 objContasPagasInfo.DataConfDt_Pag = DataConfDt_Pag
             End If
 
-            If IsColumnNull("DataConfVl_Pag") Then
-                SetColumnNull("DataConfVl_Pag")
-            Else
+            If Not IsColumnNull("DataConfVl_Pag") Then
                 objContasPagasInfo.DataConfVl_Pag = DataConfVl_Pag
             End If
 
-            If IsColumnNull("DataConfQdade_Pag") Then
-                SetColumnNull("DataConfQdade_Pag")
-            Else
+            If Not IsColumnNull("DataConfQdade_Pag") Then
                 objContasPagasInfo.DataConfQdade_Pag = DataConfQdade_Pag
             End If
 
-            If IsColumnNull("ObsPag_Pag") Then
-                SetColumnNull("ObsPag_Pag")
-            Else
+            If Not IsColumnNull("ObsPag_Pag") Then
                 objContasPagasInfo.ObsPag_Pag = ObsPag_Pag
             End If
 
-            If IsColumnNull("ObsEntreg_Pag") Then
-                SetColumnNull("ObsEntreg_Pag")
-            Else
+            If Not IsColumnNull("ObsEntreg_Pag") Then
                 objContasPagasInfo.ObsEntreg_Pag = ObsEntreg_Pag
             End If
 
-            If IsColumnNull("DtDocFisc_Pag") Then
-                SetColumnNull("DtDocFisc_Pag")
-            Else
+            If Not IsColumnNull("DtDocFisc_Pag") Then
                 objContasPagasInfo.DtDocFisc_Pag = DtDocFisc_Pag
             End If
 
-            If IsColumnNull("NumFiscal_Pag") Then
-                SetColumnNull("NumFiscal_Pag")
-            Else
+            If Not IsColumnNull("NumFiscal_Pag") Then
                 objContasPagasInfo.NumFiscal_Pag = NumFiscal_Pag
             End If
 
-            If IsColumnNull("NumCot_Pag") Then
-                SetColumnNull("NumCot_Pag")
-            Else
+            If Not IsColumnNull("NumCot_Pag") Then
                 objContasPagasInfo.NumCot_Pag = NumCot_Pag
             End If
 
-            If IsColumnNull("EndEntr_Pag") Then
-                SetColumnNull("EndEntr_Pag")
-            Else
+            If Not IsColumnNull("EndEntr_Pag") Then
                 objContasPagasInfo.EndEntr_Pag = EndEntr_Pag
             End If
 
-            If IsColumnNull("Endpag_Pag") Then
-                SetColumnNull("Endpag_Pag")
-            Else
+            If Not IsColumnNull("Endpag_Pag") Then
                 objContasPagasInfo.Endpag_Pag = Endpag_Pag
             End If
 
-            If IsColumnNull("CodMed_Pag") Then
-                SetColumnNull("CodMed_Pag")
-            Else
+            If Not IsColumnNull("CodMed_Pag") Then
                 objContasPagasInfo.CodMed_Pag = CodMed_Pag
             End If
 
-            If IsColumnNull("Contrato_Pag") Then
-                SetColumnNull("Contrato_Pag")
-            Else
+            If Not IsColumnNull("Contrato_Pag") Then
                 objContasPagasInfo.Contrato_Pag = Contrato_Pag
             End If
 
-            If IsColumnNull("EmpPaga_Pag") Then
-                SetColumnNull("EmpPaga_Pag")
-            Else
+            If Not IsColumnNull("EmpPaga_Pag") Then
                 objContasPagasInfo.EmpPaga_Pag = EmpPaga_Pag
             End If
 
-            If IsColumnNull("EmpFatura_Pag") Then
-                SetColumnNull("EmpFatura_Pag")
-            Else
+            If Not IsColumnNull("EmpFatura_Pag") Then
                 objContasPagasInfo.EmpFatura_Pag = EmpFatura_Pag
             End If
 
-            If IsColumnNull("OrdemCompra_Pag") Then
-                SetColumnNull("OrdemCompra_Pag")
-            Else
+            If Not IsColumnNull("OrdemCompra_Pag") Then
                 objContasPagasInfo.OrdemCompra_Pag = OrdemCompra_Pag
             End If
 
-            If IsColumnNull("CategProc_Pag") Then
-                SetColumnNull("CategProc_Pag")
-            Else
+            If Not IsColumnNull("CategProc_Pag") Then
                 objContasPagasInfo.CategProc_Pag = CategProc_Pag
             End If
 
-            If IsColumnNull("HistLanc_Pag") Then
-                SetColumnNull("HistLanc_Pag")
-            Else
+            If Not IsColumnNull("HistLanc_Pag") Then
                 objContasPagasInfo.HistLanc_Pag = HistLanc_Pag
             End If
 
-            If IsColumnNull("CategMovFin_Pag") Then
-                SetColumnNull("CategMovFin_Pag")
-            Else
+            If Not IsColumnNull("CategMovFin_Pag") Then
                 objContasPagasInfo.CategMovFin_Pag = CategMovFin_Pag
             End If
 
-            If IsColumnNull("Anexos_pag") Then
-                SetColumnNull("Anexos_pag")
-            Else
+            If Not IsColumnNull("Anexos_pag") Then
                 objContasPagasInfo.Anexos_pag = Anexos_pag
             End If
 
-            If IsColumnNull("NumEnt_Pag") Then
-                SetColumnNull("NumEnt_Pag")
-            Else
+            If Not IsColumnNull("NumEnt_Pag") Then
                 objContasPagasInfo.NumEnt_Pag = NumEnt_Pag
             End If
 
@@ -419,100 +338,68 @@ Partial Public MustInherit Class _ContasPagas
             ' columns at the top.
             objContasPagasInfo.DataVencParc_Pag = DataVencParc_Pag
 
-            If IsColumnNull("HistLancPago_Pag") Then
-                SetColumnNull("HistLancPago_Pag")
-            Else
+            If Not IsColumnNull("HistLancPago_Pag") Then
                 objContasPagasInfo.HistLancPago_Pag = HistLancPago_Pag
             End If
 
-            If IsColumnNull("AutenticaPgtoElet_Pag") Then
-                SetColumnNull("AutenticaPgtoElet_Pag")
-            Else
+            If Not IsColumnNull("AutenticaPgtoElet_Pag") Then
                 objContasPagasInfo.AutenticaPgtoElet_Pag = AutenticaPgtoElet_Pag
             End If
 
-            If IsColumnNull("TipoPagParc_pag") Then
-                SetColumnNull("TipoPagParc_pag")
-            Else
+            If Not IsColumnNull("TipoPagParc_pag") Then
                 objContasPagasInfo.TipoPagParc_pag = TipoPagParc_pag
             End If
 
-            If IsColumnNull("StatusBoleto_pag") Then
-                SetColumnNull("StatusBoleto_pag")
-            Else
+            If Not IsColumnNull("StatusBoleto_pag") Then
                 objContasPagasInfo.StatusBoleto_pag = StatusBoleto_pag
             End If
 
-            If IsColumnNull("CodigoBarra_pag") Then
-                SetColumnNull("CodigoBarra_pag")
-            Else
+            If Not IsColumnNull("CodigoBarra_pag") Then
                 objContasPagasInfo.CodigoBarra_pag = CodigoBarra_pag
             End If
 
-            If IsColumnNull("NossoNumero_pag") Then
-                SetColumnNull("NossoNumero_pag")
-            Else
+            If Not IsColumnNull("NossoNumero_pag") Then
                 objContasPagasInfo.NossoNumero_pag = NossoNumero_pag
             End If
 
-            If IsColumnNull("DataPag_pag") Then
-                SetColumnNull("DataPag_pag")
-            Else
+            If Not IsColumnNull("DataPag_pag") Then
                 objContasPagasInfo.DataPag_pag = DataPag_pag
             End If
 
-            If IsColumnNull("ConvenioConta_pag") Then
-                SetColumnNull("ConvenioConta_pag")
-            Else
+            If Not IsColumnNull("ConvenioConta_pag") Then
                 objContasPagasInfo.ConvenioConta_pag = ConvenioConta_pag
             End If
 
-            If IsColumnNull("DataAprovEmissao_pag") Then
-                SetColumnNull("DataAprovEmissao_pag")
-            Else
+            If Not IsColumnNull("DataAprovEmissao_pag") Then
                 objContasPagasInfo.DataAprovEmissao_pag = DataAprovEmissao_pag
             End If
 
 
-            If IsColumnNull("UsrAprovEmissao_pag") Then
-                SetColumnNull("UsrAprovEmissao_pag")
-            Else
+            If Not IsColumnNull("UsrAprovEmissao_pag") Then
                 objContasPagasInfo.UsrAprovEmissao_pag = UsrAprovEmissao_pag
             End If
 
-            If IsColumnNull("DataInicioCorrecao_Pag") Then
-                SetColumnNull("DataInicioCorrecao_Pag")
-            Else
+            If Not IsColumnNull("DataInicioCorrecao_Pag") Then
                 objContasPagasInfo.DataInicioCorrecao_Pag = DataInicioCorrecao_Pag
             End If
 
-            If IsColumnNull("IndiceReajuste_pag") Then
-                SetColumnNull("IndiceReajuste_pag")
-            Else
+            If Not IsColumnNull("IndiceReajuste_pag") Then
                 objContasPagasInfo.IndiceReajuste_pag = IndiceReajuste_pag
             End If
 
-            If IsColumnNull("EnviadoComoRiscoSacado_pag") Then
-                SetColumnNull("EnviadoComoRiscoSacado_pag")
-            Else
+            If Not IsColumnNull("EnviadoComoRiscoSacado_pag") Then
                 objContasPagasInfo.EnviadoComoRiscoSacado_pag = EnviadoComoRiscoSacado_pag
             End If
 
-            If IsColumnNull("CodPesNovoBeneficiario_pag") Then
-                SetColumnNull("CodPesNovoBeneficiario_pag")
-            Else
+            If Not IsColumnNull("CodPesNovoBeneficiario_pag") Then
                 objContasPagasInfo.CodPesNovoBeneficiario_pag = CodPesNovoBeneficiario_pag
             End If
 
-            If IsColumnNull("PixCopiaCola_pag") Then
-                SetColumnNull("PixCopiaCola_pag")
-            Else
+            If Not IsColumnNull("PixCopiaCola_pag") Then
                 objContasPagasInfo.PixCopiaCola_pag = PixCopiaCola_pag
             End If
 
-            If IsColumnNull("PixTxid_pag") Then
-                SetColumnNull("PixTxid_pag")
-            Else
+            If Not IsColumnNull("PixTxid_pag") Then
                 objContasPagasInfo.PixTxid_pag = PixTxid_pag
             End If
 

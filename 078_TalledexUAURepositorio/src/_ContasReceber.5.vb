@@ -460,111 +460,74 @@ Partial Public MustInherit Class _ContasReceber
 
                 objContasReceberInfo.NumVend_prc = Me.NumVend_prc
 
-                ' For a null column the Info property is not assigned and keeps its default. The
-                ' SetColumnNull call acts on the current row, not on the returned object.
-                If MyBase.IsColumnNull("Data_Prc") Then
-                    MyBase.SetColumnNull("Data_Prc")
-                Else
+                ' For a null column the Info property is not assigned and keeps its default.
+                If Not MyBase.IsColumnNull("Data_Prc") Then
                     objContasReceberInfo.Data_Prc = Me.Data_Prc
                 End If
 
-                If MyBase.IsColumnNull("Valor_Prc") Then
-                    MyBase.SetColumnNull("Valor_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Valor_Prc") Then
                     objContasReceberInfo.Valor_Prc = Me.Valor_Prc
                 End If
 
-                If MyBase.IsColumnNull("Status_Prc") Then
-                    MyBase.SetColumnNull("Status_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Status_Prc") Then
                     objContasReceberInfo.Status_Prc = Me.Status_Prc
                 End If
 
-                If MyBase.IsColumnNull("EmBanco_Prc") Then
-                    MyBase.SetColumnNull("EmBanco_Prc")
-                Else
+                If Not MyBase.IsColumnNull("EmBanco_Prc") Then
                     objContasReceberInfo.EmBanco_Prc = Me.EmBanco_Prc
                 End If
 
-                If MyBase.IsColumnNull("Origem_Prc") Then
-                    MyBase.SetColumnNull("Origem_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Origem_Prc") Then
                     objContasReceberInfo.Origem_Prc = Me.Origem_Prc
                 End If
 
-                If MyBase.IsColumnNull("Cliente_Prc") Then
-                    MyBase.SetColumnNull("Cliente_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Cliente_Prc") Then
                     objContasReceberInfo.Cliente_Prc = Me.Cliente_Prc
                 End If
 
-                If MyBase.IsColumnNull("DataPror_Prc") Then
-                    MyBase.SetColumnNull("DataPror_Prc")
-                Else
+                If Not MyBase.IsColumnNull("DataPror_Prc") Then
                     objContasReceberInfo.DataPror_Prc = Me.DataPror_Prc
                 End If
-                If MyBase.IsColumnNull("JurosParc_Prc") Then
-                    MyBase.SetColumnNull("JurosParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("JurosParc_Prc") Then
                     objContasReceberInfo.JurosParc_Prc = Me.JurosParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("ComoParc_Prc") Then
-                    MyBase.SetColumnNull("ComoParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("ComoParc_Prc") Then
                     objContasReceberInfo.ComoParc_Prc = Me.ComoParc_Prc
                 End If
-                If MyBase.IsColumnNull("IdxReaj_Prc") Then
-                    MyBase.SetColumnNull("IdxReaj_Prc")
-                Else
+                If Not MyBase.IsColumnNull("IdxReaj_Prc") Then
                     objContasReceberInfo.IdxReaj_Prc = Me.IdxReaj_Prc
                 End If
 
-                If MyBase.IsColumnNull("AmortParc_Prc") Then
-                    MyBase.SetColumnNull("AmortParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("AmortParc_Prc") Then
                     objContasReceberInfo.AmortParc_Prc = Me.AmortParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("BegEndParc_Prc") Then
-                    MyBase.SetColumnNull("BegEndParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("BegEndParc_Prc") Then
                     objContasReceberInfo.BegEndParc_Prc = Me.BegEndParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("DtIdxParc_Prc") Then
-                    MyBase.SetColumnNull("DtIdxParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("DtIdxParc_Prc") Then
                     objContasReceberInfo.DtIdxParc_Prc = Me.DtIdxParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("DtJurParc_Prc") Then
-                    MyBase.SetColumnNull("DtJurParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("DtJurParc_Prc") Then
                     objContasReceberInfo.DtJurParc_Prc = Me.DtJurParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("Cap_Prc") Then
-                    MyBase.SetColumnNull("Cap_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Cap_Prc") Then
                     objContasReceberInfo.Cap_Prc = Me.Cap_Prc
                 End If
 
-                If MyBase.IsColumnNull("TotParc_Prc") Then
-                    MyBase.SetColumnNull("TotParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("TotParc_Prc") Then
                     objContasReceberInfo.TotParc_Prc = Me.TotParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("DtParc_Prc") Then
-                    MyBase.SetColumnNull("DtParc_Prc")
-                Else
+                If Not MyBase.IsColumnNull("DtParc_Prc") Then
                     objContasReceberInfo.DtParc_Prc = Me.DtParc_Prc
                 End If
 
-                If MyBase.IsColumnNull("ValorResiduo_Prc") Then
-                    MyBase.SetColumnNull("ValorResiduo_Prc")
-                Else
+                If Not MyBase.IsColumnNull("ValorResiduo_Prc") Then
                     objContasReceberInfo.ValorResiduo_Prc = Me.ValorResiduo_Prc
                 End If
 
@@ -574,9 +537,7 @@ Partial Public MustInherit Class _ContasReceber
 
                 objContasReceberInfo.GrupoParc_Prc = Me.GrupoParc_Prc
 
-                If MyBase.IsColumnNull("StatusCbr_Prc") Then
-                    MyBase.SetColumnNull("StatusCbr_Prc")
-                Else
+                If Not MyBase.IsColumnNull("StatusCbr_Prc") Then
                     objContasReceberInfo.StatusCbr_Prc = Me.StatusCbr_Prc
                 End If
 
@@ -594,31 +555,23 @@ Partial Public MustInherit Class _ContasReceber
 
                 objContasReceberInfo.CapDesconto_Prc = Me.CapDesconto_Prc
 
-                If MyBase.IsColumnNull("Anexos_Prc") Then
-                    MyBase.SetColumnNull("Anexos_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Anexos_Prc") Then
                     objContasReceberInfo.Anexos_Prc = Me.Anexos_Prc
                 End If
 
                 objContasReceberInfo.CapDescontoAntec_Prc = Me.CapDescontoAntec_Prc
 
-                If MyBase.IsColumnNull("CapTaxaBol_prc") Then
-                    MyBase.SetColumnNull("CapTaxaBol_prc")
-                Else
+                If Not MyBase.IsColumnNull("CapTaxaBol_prc") Then
                     objContasReceberInfo.CapTaxaBol_prc = Me.CapTaxaBol_prc
                 End If
 
                 objContasReceberInfo.ValorTaxaBol_prc = Me.ValorTaxaBol_prc
 
-                If MyBase.IsColumnNull("NumCtp_prc") Then
-                    MyBase.SetColumnNull("NumCtp_prc")
-                Else
+                If Not MyBase.IsColumnNull("NumCtp_prc") Then
                     objContasReceberInfo.NumCtp_prc = Me.NumCtp_prc
                 End If
 
-                If MyBase.IsColumnNull("OrigemCusta_prc") Then
-                    MyBase.SetColumnNull("OrigemCusta_prc")
-                Else
+                If Not MyBase.IsColumnNull("OrigemCusta_prc") Then
                     objContasReceberInfo.OrigemCusta_prc = Me.OrigemCusta_prc
                 End If
 
@@ -648,47 +601,33 @@ Partial Public MustInherit Class _ContasReceber
 
                 objContasReceberInfo.DtJurosComJuros_Prc = Me.DtJurosComJuros_Prc
 
-                If MyBase.IsColumnNull("Obs_Prc") Then
-                    MyBase.SetColumnNull("Obs_Prc")
-                Else
+                If Not MyBase.IsColumnNull("Obs_Prc") Then
                     objContasReceberInfo.Obs_Prc = Me.Obs_Prc
                 End If
 
-                If MyBase.IsColumnNull("DataIniPeriodoAluguel_prc") Then
-                    MyBase.SetColumnNull("DataIniPeriodoAluguel_prc")
-                Else
+                If Not MyBase.IsColumnNull("DataIniPeriodoAluguel_prc") Then
                     objContasReceberInfo.DataIniPeriodoAluguel_prc = Me.DataIniPeriodoAluguel_prc
                 End If
 
                 objContasReceberInfo.CapRepasse_Prc = Me.CapRepasse_Prc
 
-                If MyBase.IsColumnNull("NumeroBanco_prc") Then
-                    MyBase.SetColumnNull("NumeroBanco_prc")
-                Else
+                If Not MyBase.IsColumnNull("NumeroBanco_prc") Then
                     objContasReceberInfo.NumeroBanco_prc = Me.NumeroBanco_prc
                 End If
 
-                If MyBase.IsColumnNull("ContaBanco_prc") Then
-                    MyBase.SetColumnNull("ContaBanco_prc")
-                Else
+                If Not MyBase.IsColumnNull("ContaBanco_prc") Then
                     objContasReceberInfo.ContaBanco_prc = Me.ContaBanco_prc
                 End If
 
-                If MyBase.IsColumnNull("NumPcb_prc") Then
-                    MyBase.SetColumnNull("NumPcb_prc")
-                Else
+                If Not MyBase.IsColumnNull("NumPcb_prc") Then
                     objContasReceberInfo.NumPcb_prc = Me.NumPcb_prc
                 End If
 
-                If MyBase.IsColumnNull("DataSegJuros_prc") Then
-                    MyBase.SetColumnNull("DataSegJuros_prc")
-                Else
+                If Not MyBase.IsColumnNull("DataSegJuros_prc") Then
                     objContasReceberInfo.DataSegJuros_prc = Me.DataSegJuros_prc
                 End If
 
-                If MyBase.IsColumnNull("PorcSegJuros_prc") Then
-                    MyBase.SetColumnNull("PorcSegJuros_prc")
-                Else
+                If Not MyBase.IsColumnNull("PorcSegJuros_prc") Then
                     objContasReceberInfo.PorcSegJuros_prc = Me.PorcSegJuros_prc
                 End If
 
@@ -697,22 +636,16 @@ Partial Public MustInherit Class _ContasReceber
                 objContasReceberInfo.CarenciaAtrasoCorrecao_prc = Me.CarenciaAtrasoCorrecao_prc
                 objContasReceberInfo.CobrarJurosProRata_prc = Me.CobrarJurosProRata_prc
 
-                If MyBase.IsColumnNull("TipoSeguro_prc") Then
-                    MyBase.SetColumnNull("TipoSeguro_prc")
-                Else
+                If Not MyBase.IsColumnNull("TipoSeguro_prc") Then
                     objContasReceberInfo.TipoSeguro_prc = Me.TipoSeguro_prc
                 End If
 
                 objContasReceberInfo.CobrarJurosProRataPrimeiroMes_prc = Me.CobrarJurosProRataPrimeiroMes_prc
-                If MyBase.IsColumnNull("CapDescontoCondicional_prc") Then
-                    MyBase.SetColumnNull("CapDescontoCondicional_prc")
-                Else
+                If Not MyBase.IsColumnNull("CapDescontoCondicional_prc") Then
                     objContasReceberInfo.CapDescontoCondicional_prc = Me.CapDescontoCondicional_prc
                 End If
                 
-                If MyBase.IsColumnNull("NumMdrPreferencial_prc") Then
-                    MyBase.SetColumnNull("NumMdrPreferencial_prc")
-                Else
+                If Not MyBase.IsColumnNull("NumMdrPreferencial_prc") Then
                     objContasReceberInfo.NumMdrPreferencial_prc = Me.NumMdrPreferencial_prc
                 End If
                 

@@ -2874,47 +2874,32 @@ Public MustInherit Class _ContasReceberCalc
     		objContasReceberCalcInfo.ValDescontoImposto_crc = Me.ValDescontoImposto_crc
     		objContasReceberCalcInfo.ValTaxaBol_crc = Me.ValTaxaBol_crc
 					' For the last seven columns, a null leaves the Info field at its
-					' constructed default. The SetColumnNull call acts on this entity's row,
-					' not on the Info.
-					If MyBase.IsColumnNull("ValParcelaAntec_crc") Then
-						MyBase.SetColumnNull("ValParcelaAntec_crc")
-					Else
+					' constructed default.
+					If Not MyBase.IsColumnNull("ValParcelaAntec_crc") Then
 						objContasReceberCalcInfo.ValParcelaAntec_crc = Me.ValParcelaAntec_crc
 					End If
        				
-					If MyBase.IsColumnNull("ValJurosCompAntec_crc") Then
-						MyBase.SetColumnNull("ValJurosCompAntec_crc")
-					Else
+					If Not MyBase.IsColumnNull("ValJurosCompAntec_crc") Then
 						objContasReceberCalcInfo.ValJurosCompAntec_crc = Me.ValJurosCompAntec_crc
 					End If
        				
-					If MyBase.IsColumnNull("ValJurosCompPriceAntec_crc") Then
-						MyBase.SetColumnNull("ValJurosCompPriceAntec_crc")
-					Else
+					If Not MyBase.IsColumnNull("ValJurosCompPriceAntec_crc") Then
 						objContasReceberCalcInfo.ValJurosCompPriceAntec_crc = Me.ValJurosCompPriceAntec_crc
 					End If
        				
-					If MyBase.IsColumnNull("ValCorrecaoAntec_crc") Then
-						MyBase.SetColumnNull("ValCorrecaoAntec_crc")
-					Else
+					If Not MyBase.IsColumnNull("ValCorrecaoAntec_crc") Then
 						objContasReceberCalcInfo.ValCorrecaoAntec_crc = Me.ValCorrecaoAntec_crc
 					End If
        				
-					If MyBase.IsColumnNull("CapJuros_crc") Then
-						MyBase.SetColumnNull("CapJuros_crc")
-					Else
+					If Not MyBase.IsColumnNull("CapJuros_crc") Then
 						objContasReceberCalcInfo.CapJuros_crc = Me.CapJuros_crc
 					End If
        				
-					If MyBase.IsColumnNull("CapCorrecao_crc") Then
-						MyBase.SetColumnNull("CapCorrecao_crc")
-					Else
+					If Not MyBase.IsColumnNull("CapCorrecao_crc") Then
 						objContasReceberCalcInfo.CapCorrecao_crc = Me.CapCorrecao_crc
 					End If
        				
-					If MyBase.IsColumnNull("Cap_crc") Then
-						MyBase.SetColumnNull("Cap_crc")
-					Else
+					If Not MyBase.IsColumnNull("Cap_crc") Then
 						objContasReceberCalcInfo.Cap_crc = Me.Cap_crc
 					End If
        				        									

@@ -322,56 +322,40 @@ Partial Public MustInherit Class _ContasReceberHist
                 ' For a null column, the matching property of the returned record is not assigned.
                 ' It keeps whatever value a new ContasReceberHistInfo holds. The same applies to
                 ' every column with a null check below.
-                If IsColumnNull("Valor_Prc") Then
-                    SetColumnNull("Valor_Prc")
-                Else
+                If Not IsColumnNull("Valor_Prc") Then
                     .Valor_Prc = Valor_Prc
                 End If
                 .Status_Prc = Status_Prc
-                If IsColumnNull("EmBanco_Prc") Then
-                    SetColumnNull("EmBanco_Prc")
-                Else
+                If Not IsColumnNull("EmBanco_Prc") Then
                     .EmBanco_Prc = EmBanco_Prc
                 End If
                 .Origem_Prc = Origem_Prc
                 .Cliente_Prc = Cliente_Prc
                 .DataPror_Prc = DataPror_Prc
-                If IsColumnNull("JurosParc_Prc") Then
-                    SetColumnNull("JurosParc_Prc")
-                Else
+                If Not IsColumnNull("JurosParc_Prc") Then
                     .JurosParc_Prc = JurosParc_Prc
                 End If
-                If IsColumnNull("ComoParc_Prc") Then
-                    SetColumnNull("ComoParc_Prc")
-                Else
+                If Not IsColumnNull("ComoParc_Prc") Then
                     .ComoParc_Prc = ComoParc_Prc
                 End If
-                If IsColumnNull("IdxReaj_Prc") Then
-                    SetColumnNull("IdxReaj_Prc")
-                Else
+                If Not IsColumnNull("IdxReaj_Prc") Then
                     .IdxReaj_Prc = IdxReaj_Prc
                 End If
                 .AmortParc_Prc = AmortParc_Prc
                 .BegEndParc_Prc = BegEndParc_Prc
                 .DtIdxParc_Prc = DtIdxParc_Prc
                 .DtJurParc_Prc = DtJurParc_Prc
-                If IsColumnNull("Cap_Prc") Then
-                    SetColumnNull("Cap_Prc")
-                Else
+                If Not IsColumnNull("Cap_Prc") Then
                     .Cap_Prc = Cap_Prc
                 End If
                 .TotParc_Prc = TotParc_Prc
                 .DtParc_Prc = DtParc_Prc
-                If IsColumnNull("ValorResiduo_Prc") Then
-                    SetColumnNull("ValorResiduo_Prc")
-                Else
+                If Not IsColumnNull("ValorResiduo_Prc") Then
                     .ValorResiduo_Prc = ValorResiduo_Prc
                 End If
                 .GrupoIdx_Prc = GrupoIdx_Prc
                 .GrupoParc_Prc = GrupoParc_Prc
-                If IsColumnNull("StatusCbr_Prc") Then
-                    SetColumnNull("StatusCbr_Prc")
-                Else
+                If Not IsColumnNull("StatusCbr_Prc") Then
                     .StatusCbr_Prc = StatusCbr_Prc
                 End If
                 .CapCorrecaoAtr_Prc = CapCorrecaoAtr_Prc
@@ -381,26 +365,18 @@ Partial Public MustInherit Class _ContasReceberHist
                 .CapJurosAtr_Prc = CapJurosAtr_Prc
                 .CapAcrescimo_Prc = CapAcrescimo_Prc
                 .CapDesconto_Prc = CapDesconto_Prc
-                If IsColumnNull("Anexos_Prc") Then
-                    SetColumnNull("Anexos_Prc")
-                Else
+                If Not IsColumnNull("Anexos_Prc") Then
                     .Anexos_Prc = Anexos_Prc
                 End If
                 .CapDescontoAntec_Prc = CapDescontoAntec_Prc
-                If IsColumnNull("CapTaxaBol_prc") Then
-                    SetColumnNull("CapTaxaBol_prc")
-                Else
+                If Not IsColumnNull("CapTaxaBol_prc") Then
                     .CapTaxaBol_prc = CapTaxaBol_prc
                 End If
                 .ValorTaxaBol_prc = ValorTaxaBol_prc
-                If IsColumnNull("NumCtp_prc") Then
-                    SetColumnNull("NumCtp_prc")
-                Else
+                If Not IsColumnNull("NumCtp_prc") Then
                     .NumCtp_prc = NumCtp_prc
                 End If
-                If IsColumnNull("OrigemCusta_prc") Then
-                    SetColumnNull("OrigemCusta_prc")
-                Else
+                If Not IsColumnNull("OrigemCusta_prc") Then
                     .OrigemCusta_prc = OrigemCusta_prc
                 End If
                 .CobrarMulta_prc = CobrarMulta_prc
@@ -416,64 +392,42 @@ Partial Public MustInherit Class _ContasReceberHist
                 .TotParcGrupo_prc = TotParcGrupo_prc
                 .DataCad_Prc = DataCad_Prc
                 .DtJurosComJuros_Prc = DtJurosComJuros_Prc
-                If IsColumnNull("Obs_Prc") Then
-                    SetColumnNull("Obs_Prc")
-                Else
+                If Not IsColumnNull("Obs_Prc") Then
                     .Obs_Prc = Obs_Prc
                 End If
-                If IsColumnNull("DataIniPeriodoAluguel_prc") Then
-                    SetColumnNull("DataIniPeriodoAluguel_prc")
-                Else
+                If Not IsColumnNull("DataIniPeriodoAluguel_prc") Then
                     .DataIniPeriodoAluguel_prc = DataIniPeriodoAluguel_prc
                 End If
                 .CapRepasse_Prc = CapRepasse_Prc
-                If IsColumnNull("NumeroBanco_prc") Then
-                    SetColumnNull("NumeroBanco_prc")
-                Else
+                If Not IsColumnNull("NumeroBanco_prc") Then
                     .NumeroBanco_prc = NumeroBanco_prc
                 End If
-                If IsColumnNull("ContaBanco_prc") Then
-                    SetColumnNull("ContaBanco_prc")
-                Else
+                If Not IsColumnNull("ContaBanco_prc") Then
                     .ContaBanco_prc = ContaBanco_prc
                 End If
-                If IsColumnNull("NumPcb_prc") Then
-                    SetColumnNull("NumPcb_prc")
-                Else
+                If Not IsColumnNull("NumPcb_prc") Then
                     .NumPcb_prc = NumPcb_prc
                 End If
-                If IsColumnNull("DataSegJuros_prc") Then
-                    SetColumnNull("DataSegJuros_prc")
-                Else
+                If Not IsColumnNull("DataSegJuros_prc") Then
                     .DataSegJuros_prc = DataSegJuros_prc
                 End If
-                If IsColumnNull("PorcSegJuros_prc") Then
-                    SetColumnNull("PorcSegJuros_prc")
-                Else
+                If Not IsColumnNull("PorcSegJuros_prc") Then
                     .PorcSegJuros_prc = PorcSegJuros_prc
                 End If
                 .CarenciaAtraso_prc = CarenciaAtraso_prc
                 .CarenciaAtrasoCorrecao_prc = CarenciaAtrasoCorrecao_prc
                 .CobrarJurosProRata_prc = CobrarJurosProRata_prc
-                If IsColumnNull("TipoSeguro_prc") Then
-                    SetColumnNull("TipoSeguro_prc")
-                Else
+                If Not IsColumnNull("TipoSeguro_prc") Then
                     .TipoSeguro_prc = TipoSeguro_prc
                 End If
                 .CobrarJurosProRataPrimeiroMes_prc = CobrarJurosProRataPrimeiroMes_prc
-                If IsColumnNull("CapDescontoCondicional_prc") Then
-                    SetColumnNull("CapDescontoCondicional_prc")
-                Else
+                If Not IsColumnNull("CapDescontoCondicional_prc") Then
                     .CapDescontoCondicional_prc = CapDescontoCondicional_prc
                 End If
-                If IsColumnNull("Renegociada_prc") Then
-                    SetColumnNull("Renegociada_prc")
-                Else
+                If Not IsColumnNull("Renegociada_prc") Then
                     .Renegociada_prc = Renegociada_prc
                 End If
-                If IsColumnNull("NumMdrPreferencial_prc") Then
-                    SetColumnNull("NumMdrPreferencial_prc")
-                Else
+                If Not IsColumnNull("NumMdrPreferencial_prc") Then
                     .NumMdrPreferencial_prc = NumMdrPreferencial_prc
                 End If
             End If

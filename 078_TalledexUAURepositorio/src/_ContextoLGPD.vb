@@ -1193,9 +1193,7 @@ Public MustInherit Class _ContextoLGPD
             objContextoLGPDInfo.Descricao_clgpd = Me.Descricao_clgpd
             objContextoLGPDInfo.Resumo_clgpd = Me.Resumo_clgpd
             ' When the column is null, the info's CodColgpd_clgpd is left unassigned.
-            If Me.IsColumnNull(ColumnNames.CodColgpd_clgpd) Then
-                Me.SetColumnNull(ColumnNames.CodColgpd_clgpd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodColgpd_clgpd) Then
                 objContextoLGPDInfo.CodColgpd_clgpd = Me.CodColgpd_clgpd
             End If
 

@@ -1388,9 +1388,7 @@ Public MustInherit Class _ContratoEspecial
 			objContratoEspecialInfo.DataRegistro_ce = Me.DataRegistro_ce
 			' When DataTermino_ce is null, the returned info keeps its own default for that field
 			' instead of a converted value.
-			If Me.IsColumnNull("DataTermino_ce") Then
-				Me.SetColumnNull("DataTermino_ce")
-			Else
+			If Not Me.IsColumnNull("DataTermino_ce") Then
 				objContratoEspecialInfo.DataTermino_ce = Me.DataTermino_ce
 			End If	
 			objContratoEspecialInfo.DataCad_ce = Me.DataCad_ce

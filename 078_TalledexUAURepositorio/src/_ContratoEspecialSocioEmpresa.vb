@@ -1760,39 +1760,25 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
             objEntidadeInfo.NumContrato_ce = NumContrato_ce
             ' A null optional column leaves the matching field of the info object unset, at
             ' its default value.
-            If (Me.IsColumnNull("ObraInsumo_cese")) Then
-                Me.SetColumnNull("ObraInsumo_cese")
-            Else
+            If Not Me.IsColumnNull("ObraInsumo_cese") Then
                 objEntidadeInfo.ObraInsumo_cese = ObraInsumo_cese
             End If
-            If (Me.IsColumnNull("ItemProcesso_cese")) Then
-                Me.SetColumnNull("ItemProcesso_cese")
-            Else
+            If Not Me.IsColumnNull("ItemProcesso_cese") Then
                 objEntidadeInfo.ItemProcesso_cese = ItemProcesso_cese
             End If
-            If (Me.IsColumnNull("InsumoPlanejado_cese")) Then
-                Me.SetColumnNull("InsumoPlanejado_cese")
-            Else
+            If Not Me.IsColumnNull("InsumoPlanejado_cese") Then
                 objEntidadeInfo.InsumoPlanejado_cese = InsumoPlanejado_cese
             End If
-            If (Me.IsColumnNull("Produto_cese")) Then
-                Me.SetColumnNull("Produto_cese")
-            Else
+            If Not Me.IsColumnNull("Produto_cese") Then
                 objEntidadeInfo.Produto_cese = Produto_cese
             End If
-            If (Me.IsColumnNull("Contrato_cese")) Then
-                Me.SetColumnNull("Contrato_cese")
-            Else
+            If Not Me.IsColumnNull("Contrato_cese") Then
                 objEntidadeInfo.Contrato_cese = Contrato_cese
             End If
-            If (Me.IsColumnNull("Item_cese")) Then
-                Me.SetColumnNull("Item_cese")
-            Else
+            If Not Me.IsColumnNull("Item_cese") Then
                 objEntidadeInfo.Item_cese = Item_cese
             End If
-            If (Me.IsColumnNull("Comp_cese")) Then
-                Me.SetColumnNull("Comp_cese")
-            Else
+            If Not Me.IsColumnNull("Comp_cese") Then
                 objEntidadeInfo.Comp_cese = Comp_cese
             End If
         End If

@@ -231,39 +231,25 @@ Partial Public Class _ContratoEspecialSocioPessoa
 			objInfo.DataCad_cesp = Me.DataCad_cesp
 			objInfo.NumContrato_ce = Me.NumContrato_ce
 			' When a column is null, the matching objInfo property is left unassigned.
-			If Me.IsColumnNull("ObraInsumo_cesp") then
-				Me.SetColumnNull("ObraInsumo_cesp")
-			Else
+			If Not Me.IsColumnNull("ObraInsumo_cesp") Then
 				objInfo.ObraInsumo_cesp = Me.ObraInsumo_cesp
 			End If
-			If Me.IsColumnNull("ItemProcesso_cesp") then
-				Me.SetColumnNull("ItemProcesso_cesp")
-			Else
+			If Not Me.IsColumnNull("ItemProcesso_cesp") Then
 				objInfo.ItemProcesso_cesp = Me.ItemProcesso_cesp
 			End If
-			If Me.IsColumnNull("InsumoPlanejado_cesp") then
-				Me.SetColumnNull("InsumoPlanejado_cesp")
-			Else
+			If Not Me.IsColumnNull("InsumoPlanejado_cesp") Then
 				objInfo.InsumoPlanejado_cesp = Me.InsumoPlanejado_cesp
 			End If
-			If Me.IsColumnNull("Produto_cesp") then
-				Me.SetColumnNull("Produto_cesp")
-			Else
+			If Not Me.IsColumnNull("Produto_cesp") Then
 				objInfo.Produto_cesp = Me.Produto_cesp
 			End If
-			If Me.IsColumnNull("Contrato_cesp") then
-				Me.SetColumnNull("Contrato_cesp")
-			Else
+			If Not Me.IsColumnNull("Contrato_cesp") Then
 				objInfo.Contrato_cesp = Me.Contrato_cesp
 			End If
-			If Me.IsColumnNull("Item_cesp") then
-				Me.SetColumnNull("Item_cesp")
-			Else
+			If Not Me.IsColumnNull("Item_cesp") Then
 				objInfo.Item_cesp = Me.Item_cesp
 			End If
-			If Me.IsColumnNull("Comp_cesp") then
-				Me.SetColumnNull("Comp_cesp")
-			Else
+			If Not Me.IsColumnNull("Comp_cesp") Then
 				objInfo.Comp_cesp = Me.Comp_cesp
 			End If
         End If

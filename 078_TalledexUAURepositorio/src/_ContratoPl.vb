@@ -1808,16 +1808,12 @@ Public MustInherit Class _ContratoPl
 
             ' A null value column is not copied, so the returned Info keeps that column at its
             ' own default.
-            If (MyBase.IsColumnNull("ValorVinc_ContPl")) Then
-                MyBase.SetColumnNull("ValorVinc_ContPl")
-            Else
+            If Not MyBase.IsColumnNull("ValorVinc_ContPl") Then
                 objContratoPlInfo.ValorVinc_ContPl = ValorVinc_ContPl
             End If
 
 
-            If (MyBase.IsColumnNull("ValorAprov_ContPl")) Then
-                MyBase.SetColumnNull("ValorAprov_ContPl")
-            Else
+            If Not MyBase.IsColumnNull("ValorAprov_ContPl") Then
                 objContratoPlInfo.ValorAprov_ContPl = ValorAprov_ContPl
             End If
 

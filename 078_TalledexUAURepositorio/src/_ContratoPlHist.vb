@@ -743,14 +743,10 @@ Public MustInherit Class _ContratoPlHist
             objInfo.Item_ContPlHist = Item_ContPlHist
             objInfo.Serv_ContPlHist = Serv_ContPlHist
             objInfo.Ins_ContPlHist = Ins_ContPlHist
-            If MyBase.IsColumnNull("ValorVinc_ContPlHist") Then
-                MyBase.SetColumnNull("ValorVinc_ContPlHist")
-            Else
+            If Not MyBase.IsColumnNull("ValorVinc_ContPlHist") Then
                 objInfo.ValorVinc_ContPlHist = ValorVinc_ContPlHist
             End If
-            If MyBase.IsColumnNull("ValorAprov_ContPlHist") Then
-                MyBase.SetColumnNull("ValorAprov_ContPlHist")
-            Else
+            If Not MyBase.IsColumnNull("ValorAprov_ContPlHist") Then
                 objInfo.ValorAprov_ContPlHist = ValorAprov_ContPlHist
             End If
         End If

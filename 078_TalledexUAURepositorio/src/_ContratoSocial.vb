@@ -1483,16 +1483,12 @@ Public MustInherit Class _ContratoSocial
 		' The info is returned with default values when the view is at BOF or EOF, which
 		' means it has no current row.
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
-			If Me.IsColumnNull(ColumnNames.Anexos_cs) Then
-				Me.SetColumnNull(_daoInfo.ColumnNames().Anexos_cs)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_cs) Then
 				_daoInfo.Anexos_cs = Me.Anexos_cs
 			End If
 			_daoInfo.Empresa_cs = Me.Empresa_cs
 			_daoInfo.Descricao_cs = Me.Descricao_cs
-			If Me.IsColumnNull(ColumnNames.DataRegistro_cs) Then
-				Me.SetColumnNull(_daoInfo.ColumnNames().DataRegistro_cs)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataRegistro_cs) Then
 				_daoInfo.DataRegistro_cs = Me.DataRegistro_cs
 			End If
 			_daoInfo.ValTotalContrato_cs = Me.ValTotalContrato_cs

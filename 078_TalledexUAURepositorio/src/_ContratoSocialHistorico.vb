@@ -1451,15 +1451,11 @@ Public MustInherit Class _ContratoSocialHistorico
             objInfo.NumHist_csh = Me.NumHist_csh
             objInfo.Empresa_csh = Me.Empresa_csh
             objInfo.Descricao_csh = Me.Descricao_csh
-            If MyBase.IsColumnNull("AlteracaoContratual_csh") Then
-                MyBase.SetColumnNull("AlteracaoContratual_csh")
-            Else
+            If Not MyBase.IsColumnNull("AlteracaoContratual_csh") Then
                 objInfo.AlteracaoContratual_csh = Me.AlteracaoContratual_csh
             End If
             ' A null column here leaves the Info field at its default value.
-            If MyBase.IsColumnNull("DataRegistro_csh") Then
-                MyBase.SetColumnNull("DataRegistro_csh")
-            Else
+            If Not MyBase.IsColumnNull("DataRegistro_csh") Then
                 objInfo.DataRegistro_csh = Me.DataRegistro_csh
             End If
             objInfo.ValTotalContrato_csh = Me.ValTotalContrato_csh

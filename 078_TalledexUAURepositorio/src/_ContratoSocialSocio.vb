@@ -2102,54 +2102,34 @@ Public MustInherit Class _ContratoSocialSocio
             objContratoSocialSocioInfo.Empresa_css = Me.Empresa_css
             ' Nullable columns are copied only when they are not null. For a null column the
             ' returned Info's field is left unset.
-            If IsColumnNull(ColumnNames.PorcCotaVotante_css) Then
-                Me.SetColumnNull(ColumnNames.PorcCotaVotante_css)
-            Else
+            If Not IsColumnNull(ColumnNames.PorcCotaVotante_css) Then
                 objContratoSocialSocioInfo.PorcCotaVotante_css = Me.PorcCotaVotante_css
             End If
-            If IsColumnNull(ColumnNames.CodPesRepLegal_css) Then
-                Me.SetColumnNull(ColumnNames.CodPesRepLegal_css)
-            Else
+            If Not IsColumnNull(ColumnNames.CodPesRepLegal_css) Then
                 objContratoSocialSocioInfo.CodPesRepLegal_css = Me.CodPesRepLegal_css
             End If
-            If IsColumnNull(ColumnNames.QualificacaoPesSped_css) Then
-                Me.SetColumnNull(ColumnNames.QualificacaoPesSped_css)
-            Else
+            If Not IsColumnNull(ColumnNames.QualificacaoPesSped_css) Then
                 objContratoSocialSocioInfo.QualificacaoPesSped_css = Me.QualificacaoPesSped_css
             End If
-            If IsColumnNull(ColumnNames.ObraInsumo_css) Then
-                Me.SetColumnNull(ColumnNames.ObraInsumo_css)
-            Else
+            If Not IsColumnNull(ColumnNames.ObraInsumo_css) Then
                 objContratoSocialSocioInfo.ObraInsumo_css = Me.ObraInsumo_css
             End If
-            If IsColumnNull(ColumnNames.ItemProcesso_css) Then
-                Me.SetColumnNull(ColumnNames.ItemProcesso_css)
-            Else
+            If Not IsColumnNull(ColumnNames.ItemProcesso_css) Then
                 objContratoSocialSocioInfo.ItemProcesso_css = Me.ItemProcesso_css
             End If
-            If IsColumnNull(ColumnNames.InsumoPlanejado_css) Then
-                Me.SetColumnNull(ColumnNames.InsumoPlanejado_css)
-            Else
+            If Not IsColumnNull(ColumnNames.InsumoPlanejado_css) Then
                 objContratoSocialSocioInfo.InsumoPlanejado_css = Me.InsumoPlanejado_css
             End If
-            If IsColumnNull(ColumnNames.Produto_css) Then
-                Me.SetColumnNull(ColumnNames.Produto_css)
-            Else
+            If Not IsColumnNull(ColumnNames.Produto_css) Then
                 objContratoSocialSocioInfo.Produto_css = Me.Produto_css
             End If
-            If IsColumnNull(ColumnNames.Contrato_css) Then
-                Me.SetColumnNull(ColumnNames.Contrato_css)
-            Else
+            If Not IsColumnNull(ColumnNames.Contrato_css) Then
                 objContratoSocialSocioInfo.Contrato_css = Me.Contrato_css
             End If
-            If IsColumnNull(ColumnNames.Item_css) Then
-                Me.SetColumnNull(ColumnNames.Item_css)
-            Else
+            If Not IsColumnNull(ColumnNames.Item_css) Then
                 objContratoSocialSocioInfo.Item_css = Me.Item_css
             End If
-            If IsColumnNull(ColumnNames.Comp_css) Then
-                Me.SetColumnNull(ColumnNames.Comp_css)
-            Else
+            If Not IsColumnNull(ColumnNames.Comp_css) Then
                 objContratoSocialSocioInfo.Comp_css = Me.Comp_css
             End If
 

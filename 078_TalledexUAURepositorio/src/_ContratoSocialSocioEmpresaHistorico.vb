@@ -2810,104 +2810,74 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
             objContratoSocialSocioEmpresaHistoricoInfo.PorcCota_csseh = Me.PorcCota_csseh
 
 
-            ' For a NULL column the Info property is left at its default. The call on this
-            ' entity writes NULL over a column that is already NULL, so the row's values do
-            ' not change.
-            If Me.IsColumnNull("ValCota_csseh") Then
-                Me.SetColumnNull("ValCota_csseh")
-            Else
+            ' For a NULL column the Info property is left at its default.
+            If Not Me.IsColumnNull("ValCota_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.ValCota_csseh = Me.ValCota_csseh
             End If
 
 
             objContratoSocialSocioEmpresaHistoricoInfo.VinculoSocietario_csseh = Me.VinculoSocietario_csseh
-            If Me.IsColumnNull("Cap_csseh") Then
-                Me.SetColumnNull("Cap_csseh")
-            Else
+            If Not Me.IsColumnNull("Cap_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.Cap_csseh = Me.Cap_csseh
             End If
 
 
-            If Me.IsColumnNull("PorcCotaVotante_csseh") Then
-                Me.SetColumnNull("PorcCotaVotante_csseh")
-            Else
+            If Not Me.IsColumnNull("PorcCotaVotante_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.PorcCotaVotante_csseh = Me.PorcCotaVotante_csseh
             End If
 
 
-            If Me.IsColumnNull("TipoRelacionamentoSocietario_csseh") Then
-                Me.SetColumnNull("TipoRelacionamentoSocietario_csseh")
-            Else
+            If Not Me.IsColumnNull("TipoRelacionamentoSocietario_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.TipoRelacionamentoSocietario_csseh = Me.TipoRelacionamentoSocietario_csseh
             End If
 
 
-            If Me.IsColumnNull("Obra_csseh") Then
-                Me.SetColumnNull("Obra_csseh")
-            Else
+            If Not Me.IsColumnNull("Obra_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.Obra_csseh = Me.Obra_csseh
             End If
 
 
-            If Me.IsColumnNull("CodPesRepLegal_csseh") Then
-                Me.SetColumnNull("CodPesRepLegal_csseh")
-            Else
+            If Not Me.IsColumnNull("CodPesRepLegal_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.CodPesRepLegal_csseh = Me.CodPesRepLegal_csseh
             End If
 
 
-            If Me.IsColumnNull("QualificacaoPesSped_csseh") Then
-                Me.SetColumnNull("QualificacaoPesSped_csseh")
-            Else
+            If Not Me.IsColumnNull("QualificacaoPesSped_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.QualificacaoPesSped_csseh = Me.QualificacaoPesSped_csseh
             End If
 
 
-            If Me.IsColumnNull("ObraInsumo_csseh") Then
-                Me.SetColumnNull("ObraInsumo_csseh")
-            Else
+            If Not Me.IsColumnNull("ObraInsumo_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.ObraInsumo_csseh = Me.ObraInsumo_csseh
             End If
 
 
-            If Me.IsColumnNull("ItemProcesso_csseh") Then
-                Me.SetColumnNull("ItemProcesso_csseh")
-            Else
+            If Not Me.IsColumnNull("ItemProcesso_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.ItemProcesso_csseh = Me.ItemProcesso_csseh
             End If
 
 
-            If Me.IsColumnNull("InsumoPlanejado_csseh") Then
-                Me.SetColumnNull("InsumoPlanejado_csseh")
-            Else
+            If Not Me.IsColumnNull("InsumoPlanejado_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.InsumoPlanejado_csseh = Me.InsumoPlanejado_csseh
             End If
 
 
-            If Me.IsColumnNull("Produto_csseh") Then
-                Me.SetColumnNull("Produto_csseh")
-            Else
+            If Not Me.IsColumnNull("Produto_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.Produto_csseh = Me.Produto_csseh
             End If
 
 
-            If Me.IsColumnNull("Contrato_csseh") Then
-                Me.SetColumnNull("Contrato_csseh")
-            Else
+            If Not Me.IsColumnNull("Contrato_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.Contrato_csseh = Me.Contrato_csseh
             End If
 
 
-            If Me.IsColumnNull("Item_csseh") Then
-                Me.SetColumnNull("Item_csseh")
-            Else
+            If Not Me.IsColumnNull("Item_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.Item_csseh = Me.Item_csseh
             End If
 
 
-            If Me.IsColumnNull("Comp_csseh") Then
-                Me.SetColumnNull("Comp_csseh")
-            Else
+            If Not Me.IsColumnNull("Comp_csseh") Then
                 objContratoSocialSocioEmpresaHistoricoInfo.Comp_csseh = Me.Comp_csseh
             End If
 

@@ -319,65 +319,44 @@ Partial Public Class _ContratoSocialSocioHistorico
 'Empresa_cssh
 			objContratoSocialSocioHistoricoInfo.Empresa_cssh=Me.Empresa_cssh
 'PorcCotaVotante_cssh
-			If MyBase.IsColumnNull( "PorcCotaVotante_cssh" ) Then
-				' For a NULL column the Info field is not assigned and keeps its default. This
-				' null call acts on this entity's own column, not on the Info.
-				MyBase.SetColumnNull( "PorcCotaVotante_cssh" )
-			Else
+			' For a NULL column the Info field is not assigned and keeps its default.
+			If Not MyBase.IsColumnNull( "PorcCotaVotante_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.PorcCotaVotante_cssh=Me.PorcCotaVotante_cssh
 			End If
 'CodPesRepLegal_cssh
-			If MyBase.IsColumnNull( "CodPesRepLegal_cssh" ) Then
-				MyBase.SetColumnNull( "CodPesRepLegal_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "CodPesRepLegal_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.CodPesRepLegal_cssh=Me.CodPesRepLegal_cssh
 			End If
 'QualificacaoPesSped_cssh
-			If MyBase.IsColumnNull( "QualificacaoPesSped_cssh" ) Then
-				MyBase.SetColumnNull( "QualificacaoPesSped_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "QualificacaoPesSped_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.QualificacaoPesSped_cssh=Me.QualificacaoPesSped_cssh
 			End If
 'ObraInsumo_cssh
-			If MyBase.IsColumnNull( "ObraInsumo_cssh" ) Then
-				MyBase.SetColumnNull( "ObraInsumo_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "ObraInsumo_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.ObraInsumo_cssh=Me.ObraInsumo_cssh
 			End If
 'ItemProcesso_cssh
-			If MyBase.IsColumnNull( "ItemProcesso_cssh" ) Then
-				MyBase.SetColumnNull( "ItemProcesso_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "ItemProcesso_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.ItemProcesso_cssh=Me.ItemProcesso_cssh
 			End If
 'InsumoPlanejado_cssh
-			If MyBase.IsColumnNull( "InsumoPlanejado_cssh" ) Then
-				MyBase.SetColumnNull( "InsumoPlanejado_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "InsumoPlanejado_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.InsumoPlanejado_cssh=Me.InsumoPlanejado_cssh
 			End If
 'Produto_cssh
-			If MyBase.IsColumnNull( "Produto_cssh" ) Then
-				MyBase.SetColumnNull( "Produto_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "Produto_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.Produto_cssh=Me.Produto_cssh
 			End If
 'Contrato_cssh
-			If MyBase.IsColumnNull( "Contrato_cssh" ) Then
-				MyBase.SetColumnNull( "Contrato_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "Contrato_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.Contrato_cssh=Me.Contrato_cssh
 			End If
 'Item_cssh
-			If MyBase.IsColumnNull( "Item_cssh" ) Then
-				MyBase.SetColumnNull( "Item_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "Item_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.Item_cssh=Me.Item_cssh
 			End If
 'Comp_cssh
-			If MyBase.IsColumnNull( "Comp_cssh" ) Then
-				MyBase.SetColumnNull( "Comp_cssh" )
-			Else
+			If Not MyBase.IsColumnNull( "Comp_cssh" ) Then
 				objContratoSocialSocioHistoricoInfo.Comp_cssh=Me.Comp_cssh
 			End If
 			

@@ -540,138 +540,86 @@ Partial Public MustInherit Class _ContratoVenda
             objContratoVendaInfo.CodTipoEst_conv = Me.CodTipoEst_conv
             ' A null column leaves the matching info field at its default value. The same rule
             ' applies to every optional column below.
-            If Me.IsColumnNull("Anexos_conv") Then
-                Me.SetColumnNull("Anexos_conv")
-            Else
+            If Not Me.IsColumnNull("Anexos_conv") Then
                 objContratoVendaInfo.Anexos_conv = Me.Anexos_conv
             End If
             objContratoVendaInfo.Status_conv = Me.Status_conv
-            If Me.IsColumnNull("Objeto_conv") Then
-                Me.SetColumnNull("Objeto_conv")
-            Else
+            If Not Me.IsColumnNull("Objeto_conv") Then
                 objContratoVendaInfo.Objeto_conv = Me.Objeto_conv
             End If
-            If Me.IsColumnNull("Obs_conv") Then
-                Me.SetColumnNull("Obs_conv")
-            Else
+            If Not Me.IsColumnNull("Obs_conv") Then
                 objContratoVendaInfo.Obs_conv = Me.Obs_conv
             End If
-            If Me.IsColumnNull("EnderEntrega_conv") Then
-                Me.SetColumnNull("EnderEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("EnderEntrega_conv") Then
                 objContratoVendaInfo.EnderEntrega_conv = Me.EnderEntrega_conv
             End If
-            If Me.IsColumnNull("SetorEntrega_conv") Then
-                Me.SetColumnNull("SetorEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("SetorEntrega_conv") Then
                 objContratoVendaInfo.SetorEntrega_conv = Me.SetorEntrega_conv
             End If
-            If Me.IsColumnNull("CidadeEntrega_conv") Then
-                Me.SetColumnNull("CidadeEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("CidadeEntrega_conv") Then
                 objContratoVendaInfo.CidadeEntrega_conv = Me.CidadeEntrega_conv
             End If
-            If Me.IsColumnNull("UfEntrega_conv") Then
-                Me.SetColumnNull("UfEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("UfEntrega_conv") Then
                 objContratoVendaInfo.UfEntrega_conv = Me.UfEntrega_conv
             End If
-            If Me.IsColumnNull("CepEntrega_conv") Then
-                Me.SetColumnNull("CepEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("CepEntrega_conv") Then
                 objContratoVendaInfo.CepEntrega_conv = Me.CepEntrega_conv
             End If
-            If Me.IsColumnNull("ReferEntrega_conv") Then
-                Me.SetColumnNull("ReferEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("ReferEntrega_conv") Then
                 objContratoVendaInfo.ReferEntrega_conv = Me.ReferEntrega_conv
             End If
             objContratoVendaInfo.Situacao_conv = Me.Situacao_conv
-            If Me.IsColumnNull("DataAssinatura_conv") Then
-                Me.SetColumnNull("DataAssinatura_conv")
-            Else
+            If Not Me.IsColumnNull("DataAssinatura_conv") Then
                 objContratoVendaInfo.DataAssinatura_conv = Me.DataAssinatura_conv
             End If
-            If Me.IsColumnNull("DataVencimento_conv") Then
-                Me.SetColumnNull("DataVencimento_conv")
-            Else
+            If Not Me.IsColumnNull("DataVencimento_conv") Then
                 objContratoVendaInfo.DataVencimento_conv = Me.DataVencimento_conv
             End If
-            If Me.IsColumnNull("DataIniObra_conv") Then
-                Me.SetColumnNull("DataIniObra_conv")
-            Else
+            If Not Me.IsColumnNull("DataIniObra_conv") Then
                 objContratoVendaInfo.DataIniObra_conv = Me.DataIniObra_conv
             End If
-            If Me.IsColumnNull("DataPrestConta_conv") Then
-                Me.SetColumnNull("DataPrestConta_conv")
-            Else
+            If Not Me.IsColumnNull("DataPrestConta_conv") Then
                 objContratoVendaInfo.DataPrestConta_conv = Me.DataPrestConta_conv
             End If
-            If Me.IsColumnNull("PrazoProrrog_conv") Then
-                Me.SetColumnNull("PrazoProrrog_conv")
-            Else
+            If Not Me.IsColumnNull("PrazoProrrog_conv") Then
                 objContratoVendaInfo.PrazoProrrog_conv = Me.PrazoProrrog_conv
             End If
-            If Me.IsColumnNull("NumCm_conv") Then
-                Me.SetColumnNull("NumCm_conv")
-            Else
+            If Not Me.IsColumnNull("NumCm_conv") Then
                 objContratoVendaInfo.NumCm_conv = Me.NumCm_conv
             End If
-            If Me.IsColumnNull("NumContrOrgao_conv") Then
-                Me.SetColumnNull("NumContrOrgao_conv")
-            Else
+            If Not Me.IsColumnNull("NumContrOrgao_conv") Then
                 objContratoVendaInfo.NumContrOrgao_conv = Me.NumContrOrgao_conv
             End If
-            If Me.IsColumnNull("CodPesProp_Conv") Then
-                Me.SetColumnNull("CodPesProp_Conv")
-            Else
+            If Not Me.IsColumnNull("CodPesProp_Conv") Then
                 objContratoVendaInfo.CodPesProp_Conv = Me.CodPesProp_Conv
             End If
-            If Me.IsColumnNull("StatusPrestConta_conv") Then
-                Me.SetColumnNull("StatusPrestConta_conv")
-            Else
+            If Not Me.IsColumnNull("StatusPrestConta_conv") Then
                 objContratoVendaInfo.StatusPrestConta_conv = Me.StatusPrestConta_conv
             End If
             objContratoVendaInfo.AdmCarteira_conv = Me.AdmCarteira_conv
             objContratoVendaInfo.OcultarCustasAdm_conv = Me.OcultarCustasAdm_conv
-            If Me.IsColumnNull("NumPcb_conv") Then
-                Me.SetColumnNull("NumPcb_conv")
-            Else
+            If Not Me.IsColumnNull("NumPcb_conv") Then
                 objContratoVendaInfo.NumPcb_conv = Me.NumPcb_conv
             End If
-            If Me.IsColumnNull("CategMovFin_conv") Then
-                Me.SetColumnNull("CategMovFin_conv")
-            Else
+            If Not Me.IsColumnNull("CategMovFin_conv") Then
                 objContratoVendaInfo.CategMovFin_conv = Me.CategMovFin_conv
             End If
-            If Me.IsColumnNull("DataIniMed_conv") Then
-                Me.SetColumnNull("DataIniMed_conv")
-            Else
+            If Not Me.IsColumnNull("DataIniMed_conv") Then
                 objContratoVendaInfo.DataIniMed_conv = Me.DataIniMed_conv
             End If
-            If Me.IsColumnNull("NumMed_conv") Then
-                Me.SetColumnNull("NumMed_conv")
-            Else
+            If Not Me.IsColumnNull("NumMed_conv") Then
                 objContratoVendaInfo.NumMed_conv = Me.NumMed_conv
             End If
-            If Me.IsColumnNull("NumParc_conv") Then
-                Me.SetColumnNull("NumParc_conv")
-            Else
+            If Not Me.IsColumnNull("NumParc_conv") Then
                 objContratoVendaInfo.NumParc_conv = Me.NumParc_conv
             End If
-            If Me.IsColumnNull("FreqMed_conv") Then
-                Me.SetColumnNull("FreqMed_conv")
-            Else
+            If Not Me.IsColumnNull("FreqMed_conv") Then
                 objContratoVendaInfo.FreqMed_conv = Me.FreqMed_conv
             End If
-            If Me.IsColumnNull("FreqParc_conv") Then
-                Me.SetColumnNull("FreqParc_conv")
-            Else
+            If Not Me.IsColumnNull("FreqParc_conv") Then
                 objContratoVendaInfo.FreqParc_conv = Me.FreqParc_conv
             End If
-            If Me.IsColumnNull("FreqPrimeiraParc_conv") Then
-                Me.SetColumnNull("FreqPrimeiraParc_conv")
-            Else
+            If Not Me.IsColumnNull("FreqPrimeiraParc_conv") Then
                 objContratoVendaInfo.FreqPrimeiraParc_conv = Me.FreqPrimeiraParc_conv
             End If
             objContratoVendaInfo.UtilizarCodServicoFiscal_conv = Me.UtilizarCodServicoFiscal_conv

@@ -462,98 +462,62 @@ Partial Public MustInherit Class _ContratoVendaHist
             objContratoVendaHistInfo.CodTipoEst_conv = Me.CodTipoEst_conv
             ' A null column is not copied, so the info's field keeps whatever New gave it. Column
             ' names here are string literals and must match ContratoVendaHistColumnNames exactly.
-            If Me.IsColumnNull("Anexos_conv") Then
-                SetColumnNull("Anexos_conv")
-            Else
+            If Not Me.IsColumnNull("Anexos_conv") Then
                 objContratoVendaHistInfo.Anexos_conv = Me.Anexos_conv
             End If
             objContratoVendaHistInfo.Status_conv = Me.Status_conv
-            If Me.IsColumnNull("Objeto_conv") Then
-                SetColumnNull("Objeto_conv")
-            Else
+            If Not Me.IsColumnNull("Objeto_conv") Then
                 objContratoVendaHistInfo.Objeto_conv = Me.Objeto_conv
             End If
-            If Me.IsColumnNull("Obs_conv") Then
-                SetColumnNull("Obs_conv")
-            Else
+            If Not Me.IsColumnNull("Obs_conv") Then
                 objContratoVendaHistInfo.Obs_conv = Me.Obs_conv
             End If
-            If Me.IsColumnNull("EnderEntrega_conv") Then
-                SetColumnNull("EnderEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("EnderEntrega_conv") Then
                 objContratoVendaHistInfo.EnderEntrega_conv = Me.EnderEntrega_conv
             End If
-            If Me.IsColumnNull("SetorEntrega_conv") Then
-                SetColumnNull("SetorEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("SetorEntrega_conv") Then
                 objContratoVendaHistInfo.SetorEntrega_conv = Me.SetorEntrega_conv
             End If
-            If Me.IsColumnNull("CidadeEntrega_conv") Then
-                SetColumnNull("CidadeEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("CidadeEntrega_conv") Then
                 objContratoVendaHistInfo.CidadeEntrega_conv = Me.CidadeEntrega_conv
             End If
-            If Me.IsColumnNull("UfEntrega_conv") Then
-                SetColumnNull("UfEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("UfEntrega_conv") Then
                 objContratoVendaHistInfo.UfEntrega_conv = Me.UfEntrega_conv
             End If
-            If Me.IsColumnNull("CepEntrega_conv") Then
-                SetColumnNull("CepEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("CepEntrega_conv") Then
                 objContratoVendaHistInfo.CepEntrega_conv = Me.CepEntrega_conv
             End If
-            If Me.IsColumnNull("ReferEntrega_conv") Then
-                SetColumnNull("ReferEntrega_conv")
-            Else
+            If Not Me.IsColumnNull("ReferEntrega_conv") Then
                 objContratoVendaHistInfo.ReferEntrega_conv = Me.ReferEntrega_conv
             End If
             objContratoVendaHistInfo.Situacao_conv = Me.Situacao_conv
-            If Me.IsColumnNull("DataAssinatura_conv") Then
-                SetColumnNull("DataAssinatura_conv")
-            Else
+            If Not Me.IsColumnNull("DataAssinatura_conv") Then
                 objContratoVendaHistInfo.DataAssinatura_conv = Me.DataAssinatura_conv
             End If
-            If Me.IsColumnNull("DataVencimento_conv") Then
-                SetColumnNull("DataVencimento_conv")
-            Else
+            If Not Me.IsColumnNull("DataVencimento_conv") Then
                 objContratoVendaHistInfo.DataVencimento_conv = Me.DataVencimento_conv
             End If
-            If Me.IsColumnNull("DataIniObra_conv") Then
-                SetColumnNull("DataIniObra_conv")
-            Else
+            If Not Me.IsColumnNull("DataIniObra_conv") Then
                 objContratoVendaHistInfo.DataIniObra_conv = Me.DataIniObra_conv
             End If
-            If Me.IsColumnNull("DataPrestConta_conv") Then
-                SetColumnNull("DataPrestConta_conv")
-            Else
+            If Not Me.IsColumnNull("DataPrestConta_conv") Then
                 objContratoVendaHistInfo.DataPrestConta_conv = Me.DataPrestConta_conv
             End If
-            If Me.IsColumnNull("PrazoProrrog_conv") Then
-                SetColumnNull("PrazoProrrog_conv")
-            Else
+            If Not Me.IsColumnNull("PrazoProrrog_conv") Then
                 objContratoVendaHistInfo.PrazoProrrog_conv = Me.PrazoProrrog_conv
             End If
-            If Me.IsColumnNull("NumCm_conv") Then
-                SetColumnNull("NumCm_conv")
-            Else
+            If Not Me.IsColumnNull("NumCm_conv") Then
                 objContratoVendaHistInfo.NumCm_conv = Me.NumCm_conv
             End If
-            If Me.IsColumnNull("NumContrOrgao_conv") Then
-                SetColumnNull("NumContrOrgao_conv")
-            Else
+            If Not Me.IsColumnNull("NumContrOrgao_conv") Then
                 objContratoVendaHistInfo.NumContrOrgao_conv = Me.NumContrOrgao_conv
             End If
             ' Keep the capital C in CodPesProp_Conv. It is spelled that way in the property, the
             ' parameter and the column name.
-            If Me.IsColumnNull("CodPesProp_Conv") Then
-                SetColumnNull("CodPesProp_Conv")
-            Else
+            If Not Me.IsColumnNull("CodPesProp_Conv") Then
                 objContratoVendaHistInfo.CodPesProp_Conv = Me.CodPesProp_Conv
             End If
-            If Me.IsColumnNull("StatusPrestConta_conv") Then
-                SetColumnNull("StatusPrestConta_conv")
-            Else
+            If Not Me.IsColumnNull("StatusPrestConta_conv") Then
                 objContratoVendaHistInfo.StatusPrestConta_conv = Me.StatusPrestConta_conv
             End If
             objContratoVendaHistInfo.AdmCarteira_conv = Me.AdmCarteira_conv

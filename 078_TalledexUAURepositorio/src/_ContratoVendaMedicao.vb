@@ -1302,30 +1302,22 @@ Public MustInherit Class _ContratoVendaMedicao
 
             ' A null column leaves the matching info member unassigned. The same applies to
             ' the other nullable columns below.
-            If IsColumnNull("CodTipCon_cvm") Then
-                Me.SetColumnNull("CodTipCon_cvm")
-            Else
+            If Not IsColumnNull("CodTipCon_cvm") Then
                 objContratoVendaMedicaoInfo.CodTipCon_cvm = Me.CodTipCon_cvm
             End If
 
 
-            If IsColumnNull("NumMedicao_cvm") Then
-                Me.SetColumnNull("NumMedicao_cvm")
-            Else
+            If Not IsColumnNull("NumMedicao_cvm") Then
                 objContratoVendaMedicaoInfo.NumMedicao_cvm = Me.NumMedicao_cvm
             End If
 
 
-            If IsColumnNull("Parte_cvm") Then
-                Me.SetColumnNull("Parte_cvm")
-            Else
+            If Not IsColumnNull("Parte_cvm") Then
                 objContratoVendaMedicaoInfo.Parte_cvm = Me.Parte_cvm
             End If
 
 
-            If IsColumnNull("NumProcesso_cvm") Then
-                Me.SetColumnNull("NumProcesso_cvm")
-            Else
+            If Not IsColumnNull("NumProcesso_cvm") Then
                 objContratoVendaMedicaoInfo.NumProcesso_cvm = Me.NumProcesso_cvm
             End If
 
@@ -1338,9 +1330,7 @@ Public MustInherit Class _ContratoVendaMedicao
             objContratoVendaMedicaoInfo.Status_cvm = Me.Status_cvm
 
 
-            If IsColumnNull("Obs_cvm") Then
-                Me.SetColumnNull("Obs_cvm")
-            Else
+            If Not IsColumnNull("Obs_cvm") Then
                 objContratoVendaMedicaoInfo.Obs_cvm = Me.Obs_cvm
             End If
 
@@ -1348,16 +1338,12 @@ Public MustInherit Class _ContratoVendaMedicao
             objContratoVendaMedicaoInfo.UsrCad_cvm = Me.UsrCad_cvm
 
 
-            If IsColumnNull("UsrAprov_cvm") Then
-                Me.SetColumnNull("UsrAprov_cvm")
-            Else
+            If Not IsColumnNull("UsrAprov_cvm") Then
                 objContratoVendaMedicaoInfo.UsrAprov_cvm = Me.UsrAprov_cvm
             End If
 
 
-            If IsColumnNull("DataAprov_cvm") Then
-                Me.SetColumnNull("DataAprov_cvm")
-            Else
+            If Not IsColumnNull("DataAprov_cvm") Then
                 objContratoVendaMedicaoInfo.DataAprov_cvm = Me.DataAprov_cvm
             End If
 

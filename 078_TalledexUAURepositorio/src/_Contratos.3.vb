@@ -345,118 +345,81 @@ Partial Public MustInherit Class _Contratos
             objContratosInfo.Obra_cont = Me.Obra_cont
             objContratosInfo.CodPes_cont = Me.CodPes_cont
 
-            ' A null column is left unset in the returned object. SetColumnNull acts on this
-            ' entity's current row, which is already null there, and not on objContratosInfo, so
-            ' the field keeps the value a new ContratosInfo starts with. Every null check below in
-            ' this method works the same way.
-            If IsColumnNull("Objeto_cont") Then
-                SetColumnNull("Objeto_cont")
-            Else
+            ' A null column is left unset in the returned object, so the field keeps the value a
+            ' new ContratosInfo starts with. Every null check below in this method works the same
+            ' way.
+            If Not IsColumnNull("Objeto_cont") Then
                 objContratosInfo.Objeto_cont = Me.Objeto_cont
             End If
 
-            If IsColumnNull("DtCriacao_cont") Then
-                SetColumnNull("DtCriacao_cont")
-            Else
+            If Not IsColumnNull("DtCriacao_cont") Then
                 objContratosInfo.DtCriacao_cont = Me.DtCriacao_cont
             End If
 
-            If IsColumnNull("DtInicio_cont") Then
-                SetColumnNull("DtInicio_cont")
-            Else
+            If Not IsColumnNull("DtInicio_cont") Then
                 objContratosInfo.DtInicio_cont = Me.DtInicio_cont
             End If
 
-            If IsColumnNull("DtFim_cont") Then
-                SetColumnNull("DtFim_cont")
-            Else
+            If Not IsColumnNull("DtFim_cont") Then
                 objContratosInfo.DtFim_cont = Me.DtFim_cont
             End If
 
-            If IsColumnNull("Quem_cont") Then
-                SetColumnNull("Quem_cont")
-            Else
+            If Not IsColumnNull("Quem_cont") Then
                 objContratosInfo.Quem_cont = Me.Quem_cont
             End If
 
-            If IsColumnNull("Situacao_cont") Then
-                SetColumnNull("Situacao_cont")
-            Else
+            If Not IsColumnNull("Situacao_cont") Then
                 objContratosInfo.Situacao_cont = Me.Situacao_cont
             End If
 
-            If IsColumnNull("Tipo_Cont") Then
-                SetColumnNull("Tipo_Cont")
-            Else
+            If Not IsColumnNull("Tipo_Cont") Then
                 objContratosInfo.Tipo_Cont = Me.Tipo_Cont
             End If
 
-            If IsColumnNull("Estagio_Cont") Then
-                SetColumnNull("Estagio_Cont")
-            Else
+            If Not IsColumnNull("Estagio_Cont") Then
                 objContratosInfo.Estagio_Cont = Me.Estagio_Cont
             End If
 
-            If IsColumnNull("Obs_cont") Then
-                SetColumnNull("Obs_cont")
-            Else
+            If Not IsColumnNull("Obs_cont") Then
                 objContratosInfo.Obs_cont = Me.Obs_cont
             End If
 
-            If IsColumnNull("Status_cont") Then
-                SetColumnNull("Status_cont")
-            Else
+            If Not IsColumnNull("Status_cont") Then
                 objContratosInfo.Status_cont = Me.Status_cont
             End If
 
-            If IsColumnNull("CondPag_cont") Then
-                SetColumnNull("CondPag_cont")
-            Else
+            If Not IsColumnNull("CondPag_cont") Then
                 objContratosInfo.CondPag_cont = Me.CondPag_cont
             End If
 
-            If IsColumnNull("EndPag_cont") Then
-                SetColumnNull("EndPag_cont")
-            Else
+            If Not IsColumnNull("EndPag_cont") Then
                 objContratosInfo.EndPag_cont = Me.EndPag_cont
             End If
 
-            If IsColumnNull("CondEnt_cont") Then
-                SetColumnNull("CondEnt_cont")
-            Else
+            If Not IsColumnNull("CondEnt_cont") Then
                 objContratosInfo.CondEnt_cont = Me.CondEnt_cont
             End If
 
-            If IsColumnNull("TipoPgto_cont") Then
-                SetColumnNull("TipoPgto_cont")
-            Else
+            If Not IsColumnNull("TipoPgto_cont") Then
                 objContratosInfo.TipoPgto_cont = Me.TipoPgto_cont
             End If
 
-            If IsColumnNull("TipoEndPag_cont") Then
-                SetColumnNull("TipoEndPag_cont")
-            Else
+            If Not IsColumnNull("TipoEndPag_cont") Then
                 objContratosInfo.TipoEndPag_cont = Me.TipoEndPag_cont
             End If
 
-            If IsColumnNull("Anexos_Cont") Then
-                SetColumnNull("Anexos_Cont")
-            Else
+            If Not IsColumnNull("Anexos_Cont") Then
                 objContratosInfo.Anexos_Cont = Me.Anexos_Cont
             End If
 
             objContratosInfo.Controle_cont = Me.Controle_cont
             objContratosInfo.TipoCont_cont = Me.TipoCont_cont
 
-            If IsColumnNull("EmpPaga_cont") Then
-                SetColumnNull("EmpPaga_cont")
-            Else
+            If Not IsColumnNull("EmpPaga_cont") Then
                 objContratosInfo.EmpPaga_cont = Me.EmpPaga_cont
             End If
 
-            If IsColumnNull("EmpFatura_cont") Then
-                SetColumnNull("EmpFatura_cont")
-            Else
+            If Not IsColumnNull("EmpFatura_cont") Then
                 objContratosInfo.EmpFatura_cont = Me.EmpFatura_cont
             End If
 
@@ -464,54 +427,38 @@ Partial Public MustInherit Class _Contratos
             objContratosInfo.CasaDecQtde_Cont = Me.CasaDecQtde_Cont
             objContratosInfo.CasaDecPreco_Cont = Me.CasaDecPreco_Cont
 
-            If IsColumnNull("MotivoAlter_cont") Then
-                SetColumnNull("MotivoAlter_cont")
-            Else
+            If Not IsColumnNull("MotivoAlter_cont") Then
                 objContratosInfo.MotivoAlter_cont = Me.MotivoAlter_cont
             End If
 
-            If IsColumnNull("CarenciaBloqueioPrazo_cont") Then
-                SetColumnNull("CarenciaBloqueioPrazo_cont")
-            Else
+            If Not IsColumnNull("CarenciaBloqueioPrazo_cont") Then
                 objContratosInfo.CarenciaBloqueioPrazo_cont = Me.CarenciaBloqueioPrazo_cont
             End If
 
-            If IsColumnNull("Banco_cont") Then
-                SetColumnNull("Banco_cont")
-            Else
+            If Not IsColumnNull("Banco_cont") Then
                 objContratosInfo.Banco_cont = Me.Banco_cont
             End If
 
-            If IsColumnNull("Conta_cont") Then
-                SetColumnNull("Conta_cont")
-            Else
+            If Not IsColumnNull("Conta_cont") Then
                 objContratosInfo.Conta_cont = Me.Conta_cont
             End If
 
-            If IsColumnNull("CategMovFin_cont") Then
-                SetColumnNull("CategMovFin_cont")
-            Else
+            If Not IsColumnNull("CategMovFin_cont") Then
                 objContratosInfo.CategMovFin_cont = Me.CategMovFin_cont
             End If
 
             objContratosInfo.ContratoAtual_cont = Me.ContratoAtual_cont
             objContratosInfo.AdiantParcial_cont = Me.AdiantParcial_cont
 
-            If IsColumnNull("NaoControlarEstAdiant_cont") Then
-                SetColumnNull("NaoControlarEstAdiant_cont")
-            Else
+            If Not IsColumnNull("NaoControlarEstAdiant_cont") Then
                 objContratosInfo.NaoControlarEstAdiant_cont = Me.NaoControlarEstAdiant_cont
             End If
 
-            If IsColumnNull("TipoValorLimiteAdiant_cont") Then
-                SetColumnNull("TipoValorLimiteAdiant_cont")
-            Else
+            If Not IsColumnNull("TipoValorLimiteAdiant_cont") Then
                 objContratosInfo.TipoValorLimiteAdiant_cont = Me.TipoValorLimiteAdiant_cont
             End If
 
-            If IsColumnNull("ValorLimiteAdiant_cont") Then
-                SetColumnNull("ValorLimiteAdiant_cont")
-            Else
+            If Not IsColumnNull("ValorLimiteAdiant_cont") Then
                 objContratosInfo.ValorLimiteAdiant_cont = Me.ValorLimiteAdiant_cont
             End If
 
@@ -779,9 +726,8 @@ Partial Public MustInherit Class _Contratos
     Partial Public Class ContratosColumnNames
 
         ''' <summary>
-        ''' These strings must match the literals GetInfoData passes to IsColumnNull and
-        ''' SetColumnNull, because that method does not read this class. Renaming a column means
-        ''' changing both places.
+        ''' These strings must match the literals GetInfoData passes to IsColumnNull, because
+        ''' that method does not read this class. Renaming a column means changing both places.
         ''' </summary>
         Public ReadOnly Property Empresa_cont() As String
             Get

@@ -4433,111 +4433,71 @@ Public MustInherit Class _ContratosHist
             objContratosHistInfo.Cod_ContHist = Me.Cod_ContHist
             objContratosHistInfo.Obra_ContHist = Me.Obra_ContHist
             objContratosHistInfo.CodPes_ContHist = Me.CodPes_ContHist
-            ' The null branch writes nothing to the info object, so a NULL column leaves that
-            ' field at its default.
-            If (Me.IsColumnNull("Objeto_ContHist")) Then
-				Me.SetColumnNull("Objeto_ContHist")
-			Else
+            ' Nothing is written to the info object for a NULL column, so that field stays at its
+            ' default.
+            If Not Me.IsColumnNull("Objeto_ContHist") Then
                 objContratosHistInfo.Objeto_ContHist = Me.Objeto_ContHist
         	End If
-        	If (Me.IsColumnNull("DtCriacao_ContHist")) Then
-				Me.SetColumnNull("DtCriacao_ContHist")
-			Else
+        	If Not Me.IsColumnNull("DtCriacao_ContHist") Then
                 objContratosHistInfo.DtCriacao_ContHist = Me.DtCriacao_ContHist
         	End If
-        	If (Me.IsColumnNull("DtInicio_ContHist")) Then
-				Me.SetColumnNull("DtInicio_ContHist")
-			Else
+        	If Not Me.IsColumnNull("DtInicio_ContHist") Then
                 objContratosHistInfo.DtInicio_ContHist = Me.DtInicio_ContHist
         	End If
-        	If (Me.IsColumnNull("DtFim_ContHist")) Then
-				Me.SetColumnNull("DtFim_ContHist")
-			Else
+        	If Not Me.IsColumnNull("DtFim_ContHist") Then
                 objContratosHistInfo.DtFim_ContHist = Me.DtFim_ContHist
         	End If
-        	If (Me.IsColumnNull("Quem_ContHist")) Then
-				Me.SetColumnNull("Quem_ContHist")
-			Else
+        	If Not Me.IsColumnNull("Quem_ContHist") Then
                 objContratosHistInfo.Quem_ContHist = Me.Quem_ContHist
         	End If
-        	If (Me.IsColumnNull("Situacao_ContHist")) Then
-				Me.SetColumnNull("Situacao_ContHist")
-			Else
+        	If Not Me.IsColumnNull("Situacao_ContHist") Then
                 objContratosHistInfo.Situacao_ContHist = Me.Situacao_ContHist
         	End If
-        	If (Me.IsColumnNull("Tipo_ContHist")) Then
-				Me.SetColumnNull("Tipo_ContHist")
-			Else
+        	If Not Me.IsColumnNull("Tipo_ContHist") Then
                 objContratosHistInfo.Tipo_ContHist = Me.Tipo_ContHist
         	End If
-        	If (Me.IsColumnNull("Estagio_ContHist")) Then
-				Me.SetColumnNull("Estagio_ContHist")
-			Else
+        	If Not Me.IsColumnNull("Estagio_ContHist") Then
                 objContratosHistInfo.Estagio_ContHist = Me.Estagio_ContHist
         	End If
-        	If (Me.IsColumnNull("Obs_ContHist")) Then
-				Me.SetColumnNull("Obs_ContHist")
-			Else
+        	If Not Me.IsColumnNull("Obs_ContHist") Then
                 objContratosHistInfo.Obs_ContHist = Me.Obs_ContHist
         	End If
-        	If (Me.IsColumnNull("Status_ContHist")) Then
-				Me.SetColumnNull("Status_ContHist")
-			Else
+        	If Not Me.IsColumnNull("Status_ContHist") Then
                 objContratosHistInfo.Status_ContHist = Me.Status_ContHist
         	End If
-        	If (Me.IsColumnNull("CondPag_ContHist")) Then
-				Me.SetColumnNull("CondPag_ContHist")
-			Else
+        	If Not Me.IsColumnNull("CondPag_ContHist") Then
                 objContratosHistInfo.CondPag_ContHist = Me.CondPag_ContHist
         	End If
-        	If (Me.IsColumnNull("EndPag_ContHist")) Then
-				Me.SetColumnNull("EndPag_ContHist")
-			Else
+        	If Not Me.IsColumnNull("EndPag_ContHist") Then
                 objContratosHistInfo.EndPag_ContHist = Me.EndPag_ContHist
         	End If
-        	If (Me.IsColumnNull("CondEnt_ContHist")) Then
-				Me.SetColumnNull("CondEnt_ContHist")
-			Else
+        	If Not Me.IsColumnNull("CondEnt_ContHist") Then
                 objContratosHistInfo.CondEnt_ContHist = Me.CondEnt_ContHist
         	End If
-        	If (Me.IsColumnNull("TipoPgto_ContHist")) Then
-				Me.SetColumnNull("TipoPgto_ContHist")
-			Else
+        	If Not Me.IsColumnNull("TipoPgto_ContHist") Then
                 objContratosHistInfo.TipoPgto_ContHist = Me.TipoPgto_ContHist
         	End If
-        	If (Me.IsColumnNull("TipoEndPag_ContHist")) Then
-				Me.SetColumnNull("TipoEndPag_ContHist")
-			Else
+        	If Not Me.IsColumnNull("TipoEndPag_ContHist") Then
                 objContratosHistInfo.TipoEndPag_ContHist = Me.TipoEndPag_ContHist
         	End If
             objContratosHistInfo.Num_conthist = Me.Num_conthist
             objContratosHistInfo.TipoCont_ContHist = Me.TipoCont_ContHist
-        	If (Me.IsColumnNull("EmpPaga_ContHist")) Then
-				Me.SetColumnNull("EmpPaga_ContHist")
-			Else
+        	If Not Me.IsColumnNull("EmpPaga_ContHist") Then
                 objContratosHistInfo.EmpPaga_ContHist = Me.EmpPaga_ContHist
         	End If
-        	If (Me.IsColumnNull("EmpFatura_ContHist")) Then
-				Me.SetColumnNull("EmpFatura_ContHist")
-			Else
+        	If Not Me.IsColumnNull("EmpFatura_ContHist") Then
                 objContratosHistInfo.EmpFatura_ContHist = Me.EmpFatura_ContHist
         	End If
-        	If (Me.IsColumnNull("TotalReaj_ContHist")) Then
-				Me.SetColumnNull("TotalReaj_ContHist")
-			Else
+        	If Not Me.IsColumnNull("TotalReaj_ContHist") Then
                 objContratosHistInfo.TotalReaj_ContHist = Me.TotalReaj_ContHist
         	End If
             objContratosHistInfo.TipoServMat_ContHist = Me.TipoServMat_ContHist
             objContratosHistInfo.CasaDecQtde_ContHist = Me.CasaDecQtde_ContHist
             objContratosHistInfo.CasaDecPreco_ContHist = Me.CasaDecPreco_ContHist
-        	If (Me.IsColumnNull("MotivoAlter_contHist")) Then
-				Me.SetColumnNull("MotivoAlter_contHist")
-			Else
+        	If Not Me.IsColumnNull("MotivoAlter_contHist") Then
                 objContratosHistInfo.MotivoAlter_contHist = Me.MotivoAlter_contHist
         	End If
-        	If (Me.IsColumnNull("CarenciaBloqueioPrazo_conthist")) Then
-				Me.SetColumnNull("CarenciaBloqueioPrazo_conthist")
-			Else
+        	If Not Me.IsColumnNull("CarenciaBloqueioPrazo_conthist") Then
                 objContratosHistInfo.CarenciaBloqueioPrazo_conthist = Me.CarenciaBloqueioPrazo_conthist
         	End If
             objContratosHistInfo.AdiantParcial_contHist = Me.AdiantParcial_contHist

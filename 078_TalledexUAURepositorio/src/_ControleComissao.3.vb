@@ -424,141 +424,89 @@ Partial Public MustInherit Class _ControleComissao
 			objControleComissaoInfo.NumComissao_ctrc = NumComissao_ctrc
 			' A null column leaves the matching field in the object unset, so the object keeps
 			' its default there. Columns handled without this check are always copied.
-			If MyBase.IsColumnNull("CodCargo_ctrc") Then
-				MyBase.SetColumnNull("CodCargo_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("CodCargo_ctrc") Then
 				objControleComissaoInfo.CodCargo_ctrc = CodCargo_ctrc
 			End If
 			objControleComissaoInfo.ValComissao_ctrc = ValComissao_ctrc
-			If MyBase.IsColumnNull("DataPgto_ctrc") Then
-				MyBase.SetColumnNull("DataPgto_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("DataPgto_ctrc") Then
 				objControleComissaoInfo.DataPgto_ctrc = DataPgto_ctrc
 			End If
-			If MyBase.IsColumnNull("PorcentVenda_ctrc") Then
-				MyBase.SetColumnNull("PorcentVenda_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("PorcentVenda_ctrc") Then
 				objControleComissaoInfo.PorcentVenda_ctrc = PorcentVenda_ctrc
 			End If
 			objControleComissaoInfo.Status_ctrc = Status_ctrc
 			objControleComissaoInfo.GerarProcesso_ctrc = GerarProcesso_ctrc
-			If MyBase.IsColumnNull("NumProc_ctrc") Then
-				MyBase.SetColumnNull("NumProc_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("NumProc_ctrc") Then
 				objControleComissaoInfo.NumProc_ctrc = NumProc_ctrc
 			End If
-			If MyBase.IsColumnNull("DataLiberacao_ctrc") Then
-				MyBase.SetColumnNull("DataLiberacao_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("DataLiberacao_ctrc") Then
 				objControleComissaoInfo.DataLiberacao_ctrc = DataLiberacao_ctrc
 			End If
-			If MyBase.IsColumnNull("UsrPagou_ctrc") Then
-				MyBase.SetColumnNull("UsrPagou_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("UsrPagou_ctrc") Then
 				objControleComissaoInfo.UsrPagou_ctrc = UsrPagou_ctrc
 			End If
-			If MyBase.IsColumnNull("UsrCancelou_ctrc") Then
-				MyBase.SetColumnNull("UsrCancelou_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("UsrCancelou_ctrc") Then
 				objControleComissaoInfo.UsrCancelou_ctrc = UsrCancelou_ctrc
 			End If
-			If MyBase.IsColumnNull("DataCancelou_ctrc") Then
-				MyBase.SetColumnNull("DataCancelou_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("DataCancelou_ctrc") Then
 				objControleComissaoInfo.DataCancelou_ctrc = DataCancelou_ctrc
 			End If
-			If MyBase.IsColumnNull("Obs_ctrc") Then
-				MyBase.SetColumnNull("Obs_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("Obs_ctrc") Then
 				objControleComissaoInfo.Obs_ctrc = Obs_ctrc
 			End If
-			If MyBase.IsColumnNull("Anexos_ctrc") Then
-				MyBase.SetColumnNull("Anexos_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_ctrc") Then
 				objControleComissaoInfo.Anexos_ctrc = Anexos_ctrc
 			End If
-			If MyBase.IsColumnNull("EmpresaProc_ctrc") Then
-				MyBase.SetColumnNull("EmpresaProc_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaProc_ctrc") Then
 				objControleComissaoInfo.EmpresaProc_ctrc = EmpresaProc_ctrc
 			End If
-			If MyBase.IsColumnNull("ObraProc_ctrc") Then
-				MyBase.SetColumnNull("ObraProc_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("ObraProc_ctrc") Then
 				objControleComissaoInfo.ObraProc_ctrc = ObraProc_ctrc
 			End If
-			If MyBase.IsColumnNull("DataAcrescimo_ctrc") Then
-				MyBase.SetColumnNull("DataAcrescimo_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("DataAcrescimo_ctrc") Then
 				objControleComissaoInfo.DataAcrescimo_ctrc = DataAcrescimo_ctrc
 			End If
-			If MyBase.IsColumnNull("UsrAcrescimo_ctrc") Then
-				MyBase.SetColumnNull("UsrAcrescimo_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("UsrAcrescimo_ctrc") Then
 				objControleComissaoInfo.UsrAcrescimo_ctrc = UsrAcrescimo_ctrc
 			End If
 			objControleComissaoInfo.ValAcrescimo_ctrc = ValAcrescimo_ctrc
-			If MyBase.IsColumnNull("DataDesconto_ctrc") Then
-				MyBase.SetColumnNull("DataDesconto_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("DataDesconto_ctrc") Then
 				objControleComissaoInfo.DataDesconto_ctrc = DataDesconto_ctrc
 			End If
-			If MyBase.IsColumnNull("UsrDesconto_ctrc") Then
-				MyBase.SetColumnNull("UsrDesconto_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("UsrDesconto_ctrc") Then
 				objControleComissaoInfo.UsrDesconto_ctrc = UsrDesconto_ctrc
 			End If
 			objControleComissaoInfo.ValDesconto_ctrc = ValDesconto_ctrc
 			objControleComissaoInfo.PgtoDireto_ctrc = PgtoDireto_ctrc
 			objControleComissaoInfo.TipoLanc_ctrc = TipoLanc_ctrc
-			If MyBase.IsColumnNull("NumRecibo_ctrc") Then
-				MyBase.SetColumnNull("NumRecibo_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("NumRecibo_ctrc") Then
 				objControleComissaoInfo.NumRecibo_ctrc = NumRecibo_ctrc
 			End If
-			If MyBase.IsColumnNull("UsrLiberacao_ctrc") Then
-				MyBase.SetColumnNull("UsrLiberacao_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("UsrLiberacao_ctrc") Then
 				objControleComissaoInfo.UsrLiberacao_ctrc = UsrLiberacao_ctrc
 			End If
-			If MyBase.IsColumnNull("EmpresaBanco_ctrc") Then
-				MyBase.SetColumnNull("EmpresaBanco_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaBanco_ctrc") Then
 				objControleComissaoInfo.EmpresaBanco_ctrc = EmpresaBanco_ctrc
 			End If
-			If MyBase.IsColumnNull("NumeroBanco_ctrc") Then
-				MyBase.SetColumnNull("NumeroBanco_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("NumeroBanco_ctrc") Then
 				objControleComissaoInfo.NumeroBanco_ctrc = NumeroBanco_ctrc
 			End If
-			If MyBase.IsColumnNull("ContaBanco_ctrc") Then
-				MyBase.SetColumnNull("ContaBanco_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("ContaBanco_ctrc") Then
 				objControleComissaoInfo.ContaBanco_ctrc = ContaBanco_ctrc
 			End If
-			If MyBase.IsColumnNull("DataPrevPgto_ctrc") Then
-				MyBase.SetColumnNull("DataPrevPgto_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("DataPrevPgto_ctrc") Then
 				objControleComissaoInfo.DataPrevPgto_ctrc = DataPrevPgto_ctrc
 			End If
-			If MyBase.IsColumnNull("NumParc_ctrc") Then
-				MyBase.SetColumnNull("NumParc_ctrc")
-			Else
+			If Not MyBase.IsColumnNull("NumParc_ctrc") Then
 				objControleComissaoInfo.NumParc_ctrc = NumParc_ctrc
 			End If
-			If MyBase.IsColumnNull("NumParcGer_ctc") Then
-				MyBase.SetColumnNull("NumParcGer_ctc")
-			Else
+			If Not MyBase.IsColumnNull("NumParcGer_ctc") Then
 				objControleComissaoInfo.NumParcGer_ctc = NumParcGer_ctc
 			End If
-			If MyBase.IsColumnNull("TipoPar_ctc") Then
-				MyBase.SetColumnNull("TipoPar_ctc")
-			Else
+			If Not MyBase.IsColumnNull("TipoPar_ctc") Then
 				objControleComissaoInfo.TipoPar_ctc = TipoPar_ctc
 			End If
-			If MyBase.IsColumnNull("StatusEscritura_ctc") Then
-				MyBase.SetColumnNull("StatusEscritura_ctc")
-			Else
+			If Not MyBase.IsColumnNull("StatusEscritura_ctc") Then
 				objControleComissaoInfo.StatusEscritura_ctc = StatusEscritura_ctc
 			End If
 		End If

@@ -520,141 +520,89 @@ Partial Public MustInherit Class _ControleComissaoHist
             objControleComissaoHistInfo.CodPes_ctrc = Me.CodPes_ctrc
             ' For a null column the info's field is left unassigned and keeps whatever value a new
             ' info starts with.
-            If Me.IsColumnNull("CodCargo_ctrc") Then
-                MyBase.SetColumnNull("CodCargo_ctrc")
-            Else
+            If Not Me.IsColumnNull("CodCargo_ctrc") Then
                 objControleComissaoHistInfo.CodCargo_ctrc = Me.CodCargo_ctrc
             End If
             objControleComissaoHistInfo.ValComissao_ctrc = Me.ValComissao_ctrc
-            If Me.IsColumnNull("DataPgto_ctrc") Then
-                MyBase.SetColumnNull("DataPgto_ctrc")
-            Else
+            If Not Me.IsColumnNull("DataPgto_ctrc") Then
                 objControleComissaoHistInfo.DataPgto_ctrc = Me.DataPgto_ctrc
             End If
-            If Me.IsColumnNull("PorcentVenda_ctrc") Then
-                MyBase.SetColumnNull("PorcentVenda_ctrc")
-            Else
+            If Not Me.IsColumnNull("PorcentVenda_ctrc") Then
                 objControleComissaoHistInfo.PorcentVenda_ctrc = Me.PorcentVenda_ctrc
             End If
             objControleComissaoHistInfo.Status_ctrc = Me.Status_ctrc
             objControleComissaoHistInfo.GerarProcesso_ctrc = Me.GerarProcesso_ctrc
-            If Me.IsColumnNull("NumProc_ctrc") Then
-                MyBase.SetColumnNull("NumProc_ctrc")
-            Else
+            If Not Me.IsColumnNull("NumProc_ctrc") Then
                 objControleComissaoHistInfo.NumProc_ctrc = Me.NumProc_ctrc
             End If
-            If Me.IsColumnNull("DataLiberacao_ctrc") Then
-                MyBase.SetColumnNull("DataLiberacao_ctrc")
-            Else
+            If Not Me.IsColumnNull("DataLiberacao_ctrc") Then
                 objControleComissaoHistInfo.DataLiberacao_ctrc = Me.DataLiberacao_ctrc
             End If
-            If Me.IsColumnNull("UsrPagou_ctrc") Then
-                MyBase.SetColumnNull("UsrPagou_ctrc")
-            Else
+            If Not Me.IsColumnNull("UsrPagou_ctrc") Then
                 objControleComissaoHistInfo.UsrPagou_ctrc = Me.UsrPagou_ctrc
             End If
-            If Me.IsColumnNull("UsrCancelou_ctrc") Then
-                MyBase.SetColumnNull("UsrCancelou_ctrc")
-            Else
+            If Not Me.IsColumnNull("UsrCancelou_ctrc") Then
                 objControleComissaoHistInfo.UsrCancelou_ctrc = Me.UsrCancelou_ctrc
             End If
-            If Me.IsColumnNull("DataCancelou_ctrc") Then
-                MyBase.SetColumnNull("DataCancelou_ctrc")
-            Else
+            If Not Me.IsColumnNull("DataCancelou_ctrc") Then
                 objControleComissaoHistInfo.DataCancelou_ctrc = Me.DataCancelou_ctrc
             End If
-            If Me.IsColumnNull("Obs_ctrc") Then
-                MyBase.SetColumnNull("Obs_ctrc")
-            Else
+            If Not Me.IsColumnNull("Obs_ctrc") Then
                 objControleComissaoHistInfo.Obs_ctrc = Me.Obs_ctrc
             End If
-            If Me.IsColumnNull("Anexos_ctrc") Then
-                MyBase.SetColumnNull("Anexos_ctrc")
-            Else
+            If Not Me.IsColumnNull("Anexos_ctrc") Then
                 objControleComissaoHistInfo.Anexos_ctrc = Me.Anexos_ctrc
             End If
-            If Me.IsColumnNull("EmpresaProc_ctrc") Then
-                MyBase.SetColumnNull("EmpresaProc_ctrc")
-            Else
+            If Not Me.IsColumnNull("EmpresaProc_ctrc") Then
                 objControleComissaoHistInfo.EmpresaProc_ctrc = Me.EmpresaProc_ctrc
             End If
-            If Me.IsColumnNull("ObraProc_ctrc") Then
-                MyBase.SetColumnNull("ObraProc_ctrc")
-            Else
+            If Not Me.IsColumnNull("ObraProc_ctrc") Then
                 objControleComissaoHistInfo.ObraProc_ctrc = Me.ObraProc_ctrc
             End If
-            If Me.IsColumnNull("DataAcrescimo_ctrc") Then
-                MyBase.SetColumnNull("DataAcrescimo_ctrc")
-            Else
+            If Not Me.IsColumnNull("DataAcrescimo_ctrc") Then
                 objControleComissaoHistInfo.DataAcrescimo_ctrc = Me.DataAcrescimo_ctrc
             End If
-            If Me.IsColumnNull("UsrAcrescimo_ctrc") Then
-                MyBase.SetColumnNull("UsrAcrescimo_ctrc")
-            Else
+            If Not Me.IsColumnNull("UsrAcrescimo_ctrc") Then
                 objControleComissaoHistInfo.UsrAcrescimo_ctrc = Me.UsrAcrescimo_ctrc
             End If
             objControleComissaoHistInfo.ValAcrescimo_ctrc = Me.ValAcrescimo_ctrc
-            If Me.IsColumnNull("DataDesconto_ctrc") Then
-                MyBase.SetColumnNull("DataDesconto_ctrc")
-            Else
+            If Not Me.IsColumnNull("DataDesconto_ctrc") Then
                 objControleComissaoHistInfo.DataDesconto_ctrc = Me.DataDesconto_ctrc
             End If
-            If Me.IsColumnNull("UsrDesconto_ctrc") Then
-                MyBase.SetColumnNull("UsrDesconto_ctrc")
-            Else
+            If Not Me.IsColumnNull("UsrDesconto_ctrc") Then
                 objControleComissaoHistInfo.UsrDesconto_ctrc = Me.UsrDesconto_ctrc
             End If
             objControleComissaoHistInfo.ValDesconto_ctrc = Me.ValDesconto_ctrc
             objControleComissaoHistInfo.PgtoDireto_ctrc = Me.PgtoDireto_ctrc
             objControleComissaoHistInfo.TipoLanc_ctrc = Me.TipoLanc_ctrc
-            If Me.IsColumnNull("NumRecibo_ctrc") Then
-                MyBase.SetColumnNull("NumRecibo_ctrc")
-            Else
+            If Not Me.IsColumnNull("NumRecibo_ctrc") Then
                 objControleComissaoHistInfo.NumRecibo_ctrc = Me.NumRecibo_ctrc
             End If
-            If Me.IsColumnNull("UsrLiberacao_ctrc") Then
-                MyBase.SetColumnNull("UsrLiberacao_ctrc")
-            Else
+            If Not Me.IsColumnNull("UsrLiberacao_ctrc") Then
                 objControleComissaoHistInfo.UsrLiberacao_ctrc = Me.UsrLiberacao_ctrc
             End If
-            If Me.IsColumnNull("EmpresaBanco_ctrc") Then
-                MyBase.SetColumnNull("EmpresaBanco_ctrc")
-            Else
+            If Not Me.IsColumnNull("EmpresaBanco_ctrc") Then
                 objControleComissaoHistInfo.EmpresaBanco_ctrc = Me.EmpresaBanco_ctrc
             End If
-            If Me.IsColumnNull("NumeroBanco_ctrc") Then
-                MyBase.SetColumnNull("NumeroBanco_ctrc")
-            Else
+            If Not Me.IsColumnNull("NumeroBanco_ctrc") Then
                 objControleComissaoHistInfo.NumeroBanco_ctrc = Me.NumeroBanco_ctrc
             End If
-            If Me.IsColumnNull("ContaBanco_ctrc") Then
-                MyBase.SetColumnNull("ContaBanco_ctrc")
-            Else
+            If Not Me.IsColumnNull("ContaBanco_ctrc") Then
                 objControleComissaoHistInfo.ContaBanco_ctrc = Me.ContaBanco_ctrc
             End If
-            If Me.IsColumnNull("DataPrevPgto_ctrc") Then
-                MyBase.SetColumnNull("DataPrevPgto_ctrc")
-            Else
+            If Not Me.IsColumnNull("DataPrevPgto_ctrc") Then
                 objControleComissaoHistInfo.DataPrevPgto_ctrc = Me.DataPrevPgto_ctrc
             End If
-            If Me.IsColumnNull("NumParc_ctrc") Then
-                MyBase.SetColumnNull("NumParc_ctrc")
-            Else
+            If Not Me.IsColumnNull("NumParc_ctrc") Then
                 objControleComissaoHistInfo.NumParc_ctrc = Me.NumParc_ctrc
             End If
-            If Me.IsColumnNull("NumParcGer_ctc") Then
-                MyBase.SetColumnNull("NumParcGer_ctc")
-            Else
+            If Not Me.IsColumnNull("NumParcGer_ctc") Then
                 objControleComissaoHistInfo.NumParcGer_ctc = Me.NumParcGer_ctc
             End If
-            If Me.IsColumnNull("TipoPar_ctc") Then
-                MyBase.SetColumnNull("TipoPar_ctc")
-            Else
+            If Not Me.IsColumnNull("TipoPar_ctc") Then
                 objControleComissaoHistInfo.TipoPar_ctc = Me.TipoPar_ctc
             End If
-            If Me.IsColumnNull("StatusEscritura_ctc") Then
-                MyBase.SetColumnNull("StatusEscritura_ctc")
-            Else
+            If Not Me.IsColumnNull("StatusEscritura_ctc") Then
                 objControleComissaoHistInfo.StatusEscritura_ctc = Me.StatusEscritura_ctc
             End If
         End If

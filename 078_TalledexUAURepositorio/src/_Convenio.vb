@@ -1941,21 +1941,15 @@ MustInherit Public Class _Convenio
 		
         ' A null optional column leaves the matching info field at its default. Nothing is copied
         ' for it.
-        If MyBase.IsColumnNull("ConfirmacaoAutomatica_cnv") Then
-            MyBase.SetColumnNull("ConfirmacaoAutomatica_cnv")
-        Else
+        If Not MyBase.IsColumnNull("ConfirmacaoAutomatica_cnv") Then
             objConvenioInfo.ConfirmacaoAutomatica_cnv = ConfirmacaoAutomatica_cnv
         End If
 
-        If MyBase.IsColumnNull("UsaWorkspace_cnv") Then
-            MyBase.SetColumnNull("UsaWorkspace_cnv")
-        Else
+        If Not MyBase.IsColumnNull("UsaWorkspace_cnv") Then
             objConvenioInfo.UsaWorkspace_cnv = UsaWorkspace_cnv
         End If
 
-        If MyBase.IsColumnNull("Workspace_cnv") Then
-            MyBase.SetColumnNull("Workspace_cnv")
-        Else
+        If Not MyBase.IsColumnNull("Workspace_cnv") Then
             objConvenioInfo.Workspace_cnv = Workspace_cnv
         End If
 

@@ -1071,15 +1071,11 @@ Public MustInherit Class _ConversaoUnid
 
             ' A null column is not copied. The matching field on the returned info keeps its
             ' default.
-            If Me.IsColumnNull(ColumnNames.Fator_cu) Then
-                MyBase.SetColumnNull(ColumnNames.Fator_cu)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Fator_cu) Then
                 info.Fator_cu = Me.Fator_cu
             End If
 
-            If Me.IsColumnNull(ColumnNames.QuemCad_cu) Then
-                MyBase.SetColumnNull(ColumnNames.QuemCad_cu)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.QuemCad_cu) Then
                 info.QuemCad_cu = Me.QuemCad_cu
             End If
         End If

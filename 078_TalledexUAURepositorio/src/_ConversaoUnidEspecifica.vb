@@ -869,14 +869,10 @@ Public MustInherit Class _ConversaoUnidEspecifica
 			objConversaoUnidEspecificaInfo.UnidConvertida_cue = Me.UnidConvertida_cue
 
 			' A null Fator_cue or QuemCad_cue leaves the matching info property unassigned.
-			If (Me.IsColumnNull(ColumnNames.Fator_cue)) Then
-				MyBase.SetColumnNull(ColumnNames.Fator_cue)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Fator_cue) Then
 				objConversaoUnidEspecificaInfo.Fator_cue = Me.Fator_cue
 			End If
-			If (Me.IsColumnNull(ColumnNames.QuemCad_cue)) Then
-				MyBase.SetColumnNull(ColumnNames.QuemCad_cue)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.QuemCad_cue) Then
 				objConversaoUnidEspecificaInfo.QuemCad_cue = Me.QuemCad_cue
 			End If
 

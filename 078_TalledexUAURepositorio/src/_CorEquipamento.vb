@@ -1052,14 +1052,10 @@ Public MustInherit Class _CorEquipamento : Inherits SqlClientEntity
 
             objCorEquipamentoInfo.Codigo_CorEqu = Me.Codigo_CorEqu
             objCorEquipamentoInfo.DescCor_CorEqu = Me.DescCor_CorEqu
-            If MyBase.IsColumnNull("DataAlt_CorEqu") Then
-                MyBase.SetColumnNull("DataAlt_CorEqu")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_CorEqu") Then
                 objCorEquipamentoInfo.DataAlt_CorEqu = Me.DataAlt_CorEqu
             End If
-            If MyBase.IsColumnNull("UsrAlt_CorEqu") Then
-                MyBase.SetColumnNull("UsrAlt_CorEqu")
-            Else
+            If Not MyBase.IsColumnNull("UsrAlt_CorEqu") Then
                 objCorEquipamentoInfo.UsrAlt_CorEqu = Me.UsrAlt_CorEqu
             End If
         End If

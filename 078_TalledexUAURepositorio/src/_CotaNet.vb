@@ -2112,40 +2112,26 @@ Public MustInherit Class _CotaNet
             objCotaNetInfo.Empresa_ctn = Me.Empresa_ctn
             objCotaNetInfo.NumCot_ctn = Me.NumCot_ctn
             objCotaNetInfo.DataGer_ctn = Me.DataGer_ctn
-            If IsColumnNull("Usuario_ctn") Then
-                SetColumnNull("Usuario_ctn")
-            Else
+            If Not IsColumnNull("Usuario_ctn") Then
                 objCotaNetInfo.Usuario_ctn = Me.Usuario_ctn
             End If
             objCotaNetInfo.Site_ctn = Me.Site_ctn
-            If IsColumnNull("LoginUsr_ctn") Then
-                SetColumnNull("LoginUsr_ctn")
-            Else
+            If Not IsColumnNull("LoginUsr_ctn") Then
                 objCotaNetInfo.LoginUsr_ctn = Me.LoginUsr_ctn
             End If
-            If IsColumnNull("PrazoCotaNet_ctn") Then
-                SetColumnNull("PrazoCotaNet_ctn")
-            Else
+            If Not IsColumnNull("PrazoCotaNet_ctn") Then
                 objCotaNetInfo.PrazoCotaNet_ctn = Me.PrazoCotaNet_ctn
             End If
-            If IsColumnNull("ComentariosNet_ctn") Then
-                SetColumnNull("ComentariosNet_ctn")
-            Else
+            If Not IsColumnNull("ComentariosNet_ctn") Then
                 objCotaNetInfo.ComentariosNet_ctn = Me.ComentariosNet_ctn
             End If
-            If IsColumnNull("AvisoCotaNet_ctn") Then
-                SetColumnNull("AvisoCotaNet_ctn")
-            Else
+            If Not IsColumnNull("AvisoCotaNet_ctn") Then
                 objCotaNetInfo.AvisoCotaNet_ctn = Me.AvisoCotaNet_ctn
             End If
-            If IsColumnNull("LiberarCotaNet_ctn") Then
-                SetColumnNull("LiberarCotaNet_ctn")
-            Else
+            If Not IsColumnNull("LiberarCotaNet_ctn") Then
                 objCotaNetInfo.LiberarCotaNet_ctn = Me.LiberarCotaNet_ctn
             End If
-            If IsColumnNull("PrazoCompraNet_ctn") Then
-                SetColumnNull("PrazoCompraNet_ctn")
-            Else
+            If Not IsColumnNull("PrazoCompraNet_ctn") Then
                 objCotaNetInfo.PrazoCompraNet_ctn = Me.PrazoCompraNet_ctn
             End If
             objCotaNetInfo.CasaDecQtde_Ctn = Me.CasaDecQtde_Ctn

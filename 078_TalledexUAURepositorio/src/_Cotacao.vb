@@ -2177,79 +2177,51 @@ Public MustInherit Class _Cotacao
         If Not Me.DefaultView.EOF() AndAlso Not Me.DefaultView.BOF() Then
             objCotacaoInfo.Empresa_cot = Me.Empresa_cot
             objCotacaoInfo.Num_cot = Me.Num_cot
-            ' A null column leaves the matching member of the returned object unset. The
-            ' SetColumnNull calls in these branches act on this entity's current row, not on
-            ' the returned object.
-            If IsColumnNull("Data_cot") Then
-                Me.SetColumnNull("Data_cot")
-            Else
+            ' A null column leaves the matching member of the returned object unset.
+            If Not IsColumnNull("Data_cot") Then
                 objCotacaoInfo.Data_cot = Me.Data_cot
             End If
-            If IsColumnNull("Cotador_cot") Then
-                Me.SetColumnNull("Cotador_cot")
-            Else
+            If Not IsColumnNull("Cotador_cot") Then
                 objCotacaoInfo.Cotador_cot = Me.Cotador_cot
             End If
-            If IsColumnNull("Status_cot") Then
-                Me.SetColumnNull("Status_cot")
-            Else
+            If Not IsColumnNull("Status_cot") Then
                 objCotacaoInfo.Status_cot = Me.Status_cot
             End If
-            If IsColumnNull("Obs_cot") Then
-                Me.SetColumnNull("Obs_cot")
-            Else
+            If Not IsColumnNull("Obs_cot") Then
                 objCotacaoInfo.Obs_cot = Me.Obs_cot
             End If
-            If IsColumnNull("Tipo_cot") Then
-                Me.SetColumnNull("Tipo_cot")
-            Else
+            If Not IsColumnNull("Tipo_cot") Then
                 objCotacaoInfo.Tipo_cot = Me.Tipo_cot
             End If
-            If IsColumnNull("Anexos_cot") Then
-                Me.SetColumnNull("Anexos_cot")
-            Else
+            If Not IsColumnNull("Anexos_cot") Then
                 objCotacaoInfo.Anexos_cot = Me.Anexos_cot
             End If
-            If IsColumnNull("Descricao_cot") Then
-                Me.SetColumnNull("Descricao_cot")
-            Else
+            If Not IsColumnNull("Descricao_cot") Then
                 objCotacaoInfo.Descricao_cot = Me.Descricao_cot
             End If
-            If IsColumnNull("HistLanc_cot") Then
-                Me.SetColumnNull("HistLanc_cot")
-            Else
+            If Not IsColumnNull("HistLanc_cot") Then
                 objCotacaoInfo.HistLanc_cot = Me.HistLanc_cot
             End If
-            If IsColumnNull("CategMovFin_cot") Then
-                Me.SetColumnNull("CategMovFin_cot")
-            Else
+            If Not IsColumnNull("CategMovFin_cot") Then
                 objCotacaoInfo.CategMovFin_cot = Me.CategMovFin_cot
             End If
-            If IsColumnNull("NumCotG_cot") Then
-                Me.SetColumnNull("NumCotG_cot")
-            Else
+            If Not IsColumnNull("NumCotG_cot") Then
                 objCotacaoInfo.NumCotG_cot = Me.NumCotG_cot
             End If
             ' CasaDecQtde_Cot and CasaDecPreco_Cot are read without a null check, whatever the
             ' row holds.
             objCotacaoInfo.CasaDecQtde_Cot = Me.CasaDecQtde_Cot
             objCotacaoInfo.CasaDecPreco_Cot = Me.CasaDecPreco_Cot
-            If IsColumnNull("HistLancPago_cot") Then
-                Me.SetColumnNull("HistLancPago_cot")
-            Else
+            If Not IsColumnNull("HistLancPago_cot") Then
                 objCotacaoInfo.HistLancPago_cot = Me.HistLancPago_cot
             End If
-            If IsColumnNull("EmailResposta_cot") Then
-                Me.SetColumnNull("EmailResposta_cot")
-            Else
+            If Not IsColumnNull("EmailResposta_cot") Then
                 objCotacaoInfo.EmailResposta_cot = Me.EmailResposta_cot
             End If
             ' TipoPrecoMeta_cot is read without a null check, like the two decimal-place
             ' columns above.
             objCotacaoInfo.TipoPrecoMeta_cot = Me.TipoPrecoMeta_cot
-            If IsColumnNull("UsrCad_cot") Then
-                Me.SetColumnNull("UsrCad_cot")
-            Else
+            If Not IsColumnNull("UsrCad_cot") Then
                 objCotacaoInfo.UsrCad_cot = Me.UsrCad_cot
             End If
         End If

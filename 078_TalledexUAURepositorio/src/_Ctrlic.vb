@@ -575,9 +575,7 @@ If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 objCtrlicInfo.Term = Term
 objCtrlicInfo.Log = Log
 objCtrlicInfo.Hor = Hor
-If (IsColumnNull("LibLic")) Then
-SetColumnNull("LibLic")
-Else
+If Not IsColumnNull("LibLic") Then
 objCtrlicInfo.LibLic = LibLic
 End If
 End If

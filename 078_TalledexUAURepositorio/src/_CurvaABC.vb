@@ -1951,30 +1951,20 @@ Public Function GetInfoData() As  CurvaABCInfo
         objCurvaABCInfo.CodOrc_abc =  Me.CodOrc_abc
         ' Columns that are null are not copied, so the info object keeps its own values for
         ' them.
-        If IsColumnNull( ColumnNames.Data_abc) Then
-            SetColumnNull( ColumnNames.Data_abc)
-        Else
+        If Not IsColumnNull( ColumnNames.Data_abc) Then
             objCurvaABCInfo.Data_abc =  Me.Data_abc
         End If
-        If IsColumnNull( ColumnNames.Quem_abc) Then
-            SetColumnNull( ColumnNames.Quem_abc)
-        Else
+        If Not IsColumnNull( ColumnNames.Quem_abc) Then
             objCurvaABCInfo.Quem_abc =  Me.Quem_abc
         End If
-        If IsColumnNull( ColumnNames.DataTermino_abc) Then
-            SetColumnNull( ColumnNames.DataTermino_abc)
-        Else
+        If Not IsColumnNull( ColumnNames.DataTermino_abc) Then
             objCurvaABCInfo.DataTermino_abc =  Me.DataTermino_abc
         End If
         objCurvaABCInfo.AtInat_abc =  Me.AtInat_abc
-        If IsColumnNull( ColumnNames.Distribuida_abc) Then
-            SetColumnNull( ColumnNames.Distribuida_abc)
-        Else
+        If Not IsColumnNull( ColumnNames.Distribuida_abc) Then
             objCurvaABCInfo.Distribuida_abc =  Me.Distribuida_abc
         End If
-        If IsColumnNull( ColumnNames.DescGestao_abc) Then
-            SetColumnNull( ColumnNames.DescGestao_abc)
-        Else
+        If Not IsColumnNull( ColumnNames.DescGestao_abc) Then
             objCurvaABCInfo.DescGestao_abc =  Me.DescGestao_abc
         End If
         objCurvaABCInfo.NumGestao_abc =  Me.NumGestao_abc

@@ -3321,51 +3321,34 @@ Public MustInherit Class _CustasProprietarioDivisao
             objCustasProprietarioDivisaoInfo.DataRepasse_cpd = Me.DataRepasse_cpd
             objCustasProprietarioDivisaoInfo.PossuiDiaRepasse_cpd = Me.PossuiDiaRepasse_cpd
             ' For a null optional column the Info field is not assigned and keeps the Info's
-            ' default. The SetColumnNull call acts on this entity's own column, which
-            ' IsColumnNull has just reported as null.
-            If MyBase.IsColumnNull("HistLancRec_cpd") Then
-                MyBase.SetColumnNull("HistLancRec_cpd")
-            Else
+            ' default.
+            If Not MyBase.IsColumnNull("HistLancRec_cpd") Then
                 objCustasProprietarioDivisaoInfo.HistLancRec_cpd = Me.HistLancRec_cpd
             End If
             ' CapRepasse_cpd, PorcTaxaAdm_cpd and ValImposto_cpd are copied without a null
             ' test, like the columns above.
             objCustasProprietarioDivisaoInfo.CapRepasse_cpd = Me.CapRepasse_cpd
-            If MyBase.IsColumnNull("Complemento_cpd") Then
-                MyBase.SetColumnNull("Complemento_cpd")
-            Else
+            If Not MyBase.IsColumnNull("Complemento_cpd") Then
                 objCustasProprietarioDivisaoInfo.Complemento_cpd = Me.Complemento_cpd
             End If
             objCustasProprietarioDivisaoInfo.PorcTaxaAdm_cpd = Me.PorcTaxaAdm_cpd
-            If MyBase.IsColumnNull("TipoLanc_cpd") Then
-                MyBase.SetColumnNull("TipoLanc_cpd")
-            Else
+            If Not MyBase.IsColumnNull("TipoLanc_cpd") Then
                 objCustasProprietarioDivisaoInfo.TipoLanc_cpd = Me.TipoLanc_cpd
             End If
             objCustasProprietarioDivisaoInfo.ValImposto_cpd = Me.ValImposto_cpd
-            If MyBase.IsColumnNull("EmpresaBanco_cpd") Then
-                MyBase.SetColumnNull("EmpresaBanco_cpd")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaBanco_cpd") Then
                 objCustasProprietarioDivisaoInfo.EmpresaBanco_cpd = Me.EmpresaBanco_cpd
             End If
-            If MyBase.IsColumnNull("NumeroBanco_cpd") Then
-                MyBase.SetColumnNull("NumeroBanco_cpd")
-            Else
+            If Not MyBase.IsColumnNull("NumeroBanco_cpd") Then
                 objCustasProprietarioDivisaoInfo.NumeroBanco_cpd = Me.NumeroBanco_cpd
             End If
-            If MyBase.IsColumnNull("ContaBanco_cpd") Then
-                MyBase.SetColumnNull("ContaBanco_cpd")
-            Else
+            If Not MyBase.IsColumnNull("ContaBanco_cpd") Then
                 objCustasProprietarioDivisaoInfo.ContaBanco_cpd = Me.ContaBanco_cpd
             End If
-            If MyBase.IsColumnNull("NumCpda_cpd") Then
-                MyBase.SetColumnNull("NumCpda_cpd")
-            Else
+            If Not MyBase.IsColumnNull("NumCpda_cpd") Then
                 objCustasProprietarioDivisaoInfo.NumCpda_cpd = Me.NumCpda_cpd
             End If
-            If MyBase.IsColumnNull("CapTxAdm_cpd") Then
-                MyBase.SetColumnNull("CapTxAdm_cpd")
-            Else
+            If Not MyBase.IsColumnNull("CapTxAdm_cpd") Then
                 objCustasProprietarioDivisaoInfo.CapTxAdm_cpd = Me.CapTxAdm_cpd
             End If
 

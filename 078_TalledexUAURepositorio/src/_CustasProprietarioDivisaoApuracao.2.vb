@@ -216,19 +216,13 @@ Partial Public MustInherit Class _CustasProprietarioDivisaoApuracao
 			objCustasProprietarioDivisaoApuracaoInfo.ValImpostoRetidoTotal_cpda = Me.ValImpostoRetidoTotal_cpda
 			' A null in any of these three columns leaves the matching info property at its
 			' default instead of calling the typed getter.
-			If Me.IsColumnNull("EmpresaNf_cpda") Then
-				Me.SetColumnNull("EmpresaNf_cpda")
-			Else
+			If Not Me.IsColumnNull("EmpresaNf_cpda") Then
 				objCustasProprietarioDivisaoApuracaoInfo.EmpresaNf_cpda = Me.EmpresaNf_cpda
 			End If
-			If Me.IsColumnNull("NumNf_cpda") Then
-				Me.SetColumnNull("NumNf_cpda")
-			Else
+			If Not Me.IsColumnNull("NumNf_cpda") Then
 				objCustasProprietarioDivisaoApuracaoInfo.NumNf_cpda = Me.NumNf_cpda
 			End If
-			If Me.IsColumnNull("NumRepasseRpp_cpda") Then
-				Me.SetColumnNull("NumRepasseRpp_cpda")
-			Else
+			If Not Me.IsColumnNull("NumRepasseRpp_cpda") Then
 				objCustasProprietarioDivisaoApuracaoInfo.NumRepasseRpp_cpda = Me.NumRepasseRpp_cpda
 			End If
 			

@@ -1393,9 +1393,7 @@ Public MustInherit Class _CustasProprietarioDivisaoApuracaoImpostoRetido
 			obj.ValBase_cpdi = Me.ValBase_cpdi
 			obj.PorcAliquotaImposto_cpdi = Me.PorcAliquotaImposto_cpdi
 			obj.ValImposto_cpdi = Me.ValImposto_cpdi
-			If Me.IsColumnNull(ColumnNames.HistLanc_cpdi) Then
-				MyBase.SetColumnNull(ColumnNames.HistLanc_cpdi)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.HistLanc_cpdi) Then
 				obj.HistLanc_cpdi = Me.HistLanc_cpdi
 			End If
         End If

@@ -1501,10 +1501,7 @@ Public MustInherit Class _CustasTipo
 			objCustasTipoInfo.AtInat_Ctp = AtInat_Ctp     	
 	        ' When the column is NULL, the info's CobrarCorrecao_Ctp is left at its default
 	        ' instead of being read as a Byte.
-	        If IsColumnNull("CobrarCorrecao_Ctp") Then
-		        SetColumnNull("CobrarCorrecao_Ctp")
-        
-	        Else
+	        If Not IsColumnNull("CobrarCorrecao_Ctp") Then
 		        objCustasTipoInfo.CobrarCorrecao_Ctp = CobrarCorrecao_Ctp     	
 	        End If        
 			objCustasTipoInfo.CobrarCPMF_Ctp = CobrarCPMF_Ctp     	

@@ -1598,24 +1598,16 @@ End Class
 			objDadosBancarioParcProcInfo.NumProc_dbp = Me.NumProc_dbp
 			objDadosBancarioParcProcInfo.NumParcProc_dbp = Me.NumParcProc_dbp
 			' For null columns the info keeps its defaults instead of receiving a value.
-			If MyBase.IsColumnNull("CodPessoa_dbp") Then
-				MyBase.SetColumnNull("CodPessoa_dbp")
-			Else
+			If Not MyBase.IsColumnNull("CodPessoa_dbp") Then
                 objDadosBancarioParcProcInfo.CodPessoa_dbp = Me.CodPessoa_dbp
             End If
-			If MyBase.IsColumnNull("Banco_dbp") Then
-				MyBase.SetColumnNull("Banco_dbp")
-			Else
+			If Not MyBase.IsColumnNull("Banco_dbp") Then
                 objDadosBancarioParcProcInfo.Banco_dbp = Me.Banco_dbp
             End If
-			If MyBase.IsColumnNull("Agencia_dbp") Then
-				MyBase.SetColumnNull("Agencia_dbp")
-			Else
+			If Not MyBase.IsColumnNull("Agencia_dbp") Then
                 objDadosBancarioParcProcInfo.Agencia_dbp = Me.Agencia_dbp
             End If
-			If MyBase.IsColumnNull("Conta_dbp") Then
-				MyBase.SetColumnNull("Conta_dbp")
-			Else
+			If Not MyBase.IsColumnNull("Conta_dbp") Then
                 objDadosBancarioParcProcInfo.Conta_dbp = Me.Conta_dbp
             End If
 

@@ -2302,57 +2302,41 @@ Public MustInherit Class _DadosProcIntegracao
             ' Each nullable column is tested by its literal name. The literal must stay equal
             ' to the matching ColumnNames constant, or IsColumnNull looks up a column that
             ' does not exist.
-            If Me.IsColumnNull("EmpPaga_Proc") Then
-                Me.SetColumnNull("EmpPaga_Proc")
-            Else
+            If Not Me.IsColumnNull("EmpPaga_Proc") Then
                 objDadosProcIntegracaoInfo.EmpPaga_Proc = Me.EmpPaga_Proc
             End If
 
-            If Me.IsColumnNull("EmpFatura_Proc") Then
-                Me.SetColumnNull("EmpFatura_Proc")
-            Else
+            If Not Me.IsColumnNull("EmpFatura_Proc") Then
                 objDadosProcIntegracaoInfo.EmpFatura_Proc = Me.EmpFatura_Proc
             End If
 
-            If Me.IsColumnNull("NumProcUau_Proc") Then
-                Me.SetColumnNull("NumProcUau_Proc")
-            Else
+            If Not Me.IsColumnNull("NumProcUau_Proc") Then
                 objDadosProcIntegracaoInfo.NumProcUau_Proc = Me.NumProcUau_Proc
             End If
 
-            If Me.IsColumnNull("LogErros_Proc") Then
-                Me.SetColumnNull("LogErros_Proc")
-            Else
+            If Not Me.IsColumnNull("LogErros_Proc") Then
                 objDadosProcIntegracaoInfo.LogErros_Proc = Me.LogErros_Proc
             End If
 
             objDadosProcIntegracaoInfo.StatusRegistro_Proc = Me.StatusRegistro_Proc
 
-            If Me.IsColumnNull("LoteRegistros_Proc") Then
-                Me.SetColumnNull("LoteRegistros_Proc")
-            Else
+            If Not Me.IsColumnNull("LoteRegistros_Proc") Then
                 objDadosProcIntegracaoInfo.LoteRegistros_Proc = Me.LoteRegistros_Proc
             End If
 
             objDadosProcIntegracaoInfo.ReplanejarAutomatico_Proc = Me.ReplanejarAutomatico_Proc
 
-            If Me.IsColumnNull("GrupoRateioRecibo_proc") Then
-                Me.SetColumnNull("GrupoRateioRecibo_proc")
-            Else
+            If Not Me.IsColumnNull("GrupoRateioRecibo_proc") Then
                 objDadosProcIntegracaoInfo.GrupoRateioRecibo_proc = Me.GrupoRateioRecibo_proc
             End If
 
             objDadosProcIntegracaoInfo.GerarDocFiscal_proc = Me.GerarDocFiscal_proc
 
-            If Me.IsColumnNull("DtDocFiscal_Proc") Then
-                Me.SetColumnNull("DtDocFiscal_Proc")
-            Else
+            If Not Me.IsColumnNull("DtDocFiscal_Proc") Then
                 objDadosProcIntegracaoInfo.DtDocFiscal_Proc = Me.DtDocFiscal_Proc
             End If
 
-            If Me.IsColumnNull("TipoDoc_Proc") Then
-                Me.SetColumnNull("TipoDoc_Proc")
-            Else
+            If Not Me.IsColumnNull("TipoDoc_Proc") Then
                 objDadosProcIntegracaoInfo.TipoDoc_Proc = Me.TipoDoc_Proc
             End If
 

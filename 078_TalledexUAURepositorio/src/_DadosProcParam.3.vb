@@ -271,133 +271,84 @@ Partial Public MustInherit Class _DadosProcParam
         objDadosProcParamInfo.NumProc_ProcPar = Me.NumProc_ProcPar
         objDadosProcParamInfo.CasaDecQtde_ProcPar = Me.CasaDecQtde_ProcPar
         objDadosProcParamInfo.CasaDecPreco_ProcPar = Me.CasaDecPreco_ProcPar
-        ' For a null column nothing is copied. SetColumnNull acts on this row's own column, which
-        ' is already null, so the result field simply stays unset.
-        If MyBase.IsColumnNull("CodDepartamento_ProcPar") Then
-            MyBase.SetColumnNull("CodDepartamento_ProcPar")
-        Else
+        ' For a null column nothing is copied, so the result field simply stays unset.
+        If Not MyBase.IsColumnNull("CodDepartamento_ProcPar") Then
             objDadosProcParamInfo.CodDepartamento_ProcPar = Me.CodDepartamento_ProcPar
         End If
-        If MyBase.IsColumnNull("ReterImposto_ProcPar") Then
-            MyBase.SetColumnNull("ReterImposto_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("ReterImposto_ProcPar") Then
             objDadosProcParamInfo.ReterImposto_ProcPar = Me.ReterImposto_ProcPar
         End If
-        If MyBase.IsColumnNull("TipoImposto_ProcPar") Then
-            MyBase.SetColumnNull("TipoImposto_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("TipoImposto_ProcPar") Then
             objDadosProcParamInfo.TipoImposto_ProcPar = Me.TipoImposto_ProcPar
         End If
-        If MyBase.IsColumnNull("Aliquota_ProcPar") Then
-            MyBase.SetColumnNull("Aliquota_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("Aliquota_ProcPar") Then
             objDadosProcParamInfo.Aliquota_ProcPar = Me.Aliquota_ProcPar
         End If
-        If MyBase.IsColumnNull("DataBaseImposto_ProcPar") Then
-            MyBase.SetColumnNull("DataBaseImposto_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("DataBaseImposto_ProcPar") Then
             objDadosProcParamInfo.DataBaseImposto_ProcPar = Me.DataBaseImposto_ProcPar
         End If
-        If MyBase.IsColumnNull("Protocolo_ProcPar") Then
-            MyBase.SetColumnNull("Protocolo_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("Protocolo_ProcPar") Then
             objDadosProcParamInfo.Protocolo_ProcPar = Me.Protocolo_ProcPar
         End If
         ' Copied with no null check, like the key fields.
         objDadosProcParamInfo.Adiantamento_ProcPar = Me.Adiantamento_ProcPar
-        If MyBase.IsColumnNull("TipoFolha_ProcPar") Then
-            MyBase.SetColumnNull("TipoFolha_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("TipoFolha_ProcPar") Then
             objDadosProcParamInfo.TipoFolha_ProcPar = Me.TipoFolha_ProcPar
         End If
-        If MyBase.IsColumnNull("PorcJuro_ProcPar") Then
-            MyBase.SetColumnNull("PorcJuro_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("PorcJuro_ProcPar") Then
             objDadosProcParamInfo.PorcJuro_ProcPar = Me.PorcJuro_ProcPar
         End If
-        If MyBase.IsColumnNull("PorcMulta_ProcPar") Then
-            MyBase.SetColumnNull("PorcMulta_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("PorcMulta_ProcPar") Then
             objDadosProcParamInfo.PorcMulta_ProcPar = Me.PorcMulta_ProcPar
         End If
-        If MyBase.IsColumnNull("TipoJuro_ProcPar") Then
-            MyBase.SetColumnNull("TipoJuro_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("TipoJuro_ProcPar") Then
             objDadosProcParamInfo.TipoJuro_ProcPar = Me.TipoJuro_ProcPar
         End If
         ' Copied with no null check, like the key fields.
         objDadosProcParamInfo.QtdeParcelas_ProcPar = Me.QtdeParcelas_ProcPar
-        If MyBase.IsColumnNull("Retroagir_ProcPar") Then
-            MyBase.SetColumnNull("Retroagir_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("Retroagir_ProcPar") Then
             objDadosProcParamInfo.Retroagir_ProcPar = Me.Retroagir_ProcPar
         End If
-        If MyBase.IsColumnNull("NumCsf_ProcPar") Then
-            MyBase.SetColumnNull("NumCsf_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("NumCsf_ProcPar") Then
             objDadosProcParamInfo.NumCsf_ProcPar = Me.NumCsf_ProcPar
         End If
-        If MyBase.IsColumnNull("NumCidPracaPgto_ProcPar") Then
-            MyBase.SetColumnNull("NumCidPracaPgto_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("NumCidPracaPgto_ProcPar") Then
             objDadosProcParamInfo.NumCidPracaPgto_ProcPar = Me.NumCidPracaPgto_ProcPar
         End If
-        If MyBase.IsColumnNull("ChaveNFe_ProcPar") Then
-            MyBase.SetColumnNull("ChaveNFe_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("ChaveNFe_ProcPar") Then
             objDadosProcParamInfo.ChaveNFe_ProcPar = Me.ChaveNFe_ProcPar
         End If
-        If MyBase.IsColumnNull("StatusNFe_ProcPar") Then
-            MyBase.SetColumnNull("StatusNFe_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("StatusNFe_ProcPar") Then
             objDadosProcParamInfo.StatusNFe_ProcPar = Me.StatusNFe_ProcPar
         End If
-        If MyBase.IsColumnNull("EmpresaProcPaiReemb_ProcPar") Then
-            MyBase.SetColumnNull("EmpresaProcPaiReemb_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("EmpresaProcPaiReemb_ProcPar") Then
             objDadosProcParamInfo.EmpresaProcPaiReemb_ProcPar = Me.EmpresaProcPaiReemb_ProcPar
         End If
-        If MyBase.IsColumnNull("ObraProcPaiReemb_ProcPar") Then
-            MyBase.SetColumnNull("ObraProcPaiReemb_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("ObraProcPaiReemb_ProcPar") Then
             objDadosProcParamInfo.ObraProcPaiReemb_ProcPar = Me.ObraProcPaiReemb_ProcPar
         End If
-        If MyBase.IsColumnNull("NumProcPaiReemb_ProcPar") Then
-            MyBase.SetColumnNull("NumProcPaiReemb_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("NumProcPaiReemb_ProcPar") Then
             objDadosProcParamInfo.NumProcPaiReemb_ProcPar = Me.NumProcPaiReemb_ProcPar
         End If
         ' These string literals must match the DadosProcParamColumnNames values exactly, including
         ' the lowercase "procpar" on ApropDataPgto and NumCimp. Renaming a column means changing
         ' both places.
-        If MyBase.IsColumnNull("ApropDataPgto_procpar") Then
-            MyBase.SetColumnNull("ApropDataPgto_procpar")
-        Else
+        If Not MyBase.IsColumnNull("ApropDataPgto_procpar") Then
             objDadosProcParamInfo.ApropDataPgto_procpar = Me.ApropDataPgto_procpar
         End If
-        If MyBase.IsColumnNull("ObservacaoErro_ProcPar") Then
-            MyBase.SetColumnNull("ObservacaoErro_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("ObservacaoErro_ProcPar") Then
             objDadosProcParamInfo.ObservacaoErro_ProcPar = Me.ObservacaoErro_ProcPar
         End If
-        If MyBase.IsColumnNull("NumCimp_procpar") Then
-            MyBase.SetColumnNull("NumCimp_procpar")
-        Else
+        If Not MyBase.IsColumnNull("NumCimp_procpar") Then
             objDadosProcParamInfo.NumCimp_procpar = Me.NumCimp_procpar
         End If
-        If MyBase.IsColumnNull("MedicaoZero_ProcPar") Then
-            MyBase.SetColumnNull("MedicaoZero_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("MedicaoZero_ProcPar") Then
             objDadosProcParamInfo.MedicaoZero_ProcPar = Me.MedicaoZero_ProcPar
         End If
-        If MyBase.IsColumnNull("StatusReemb_ProcPar") Then
-            MyBase.SetColumnNull("StatusReemb_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("StatusReemb_ProcPar") Then
             objDadosProcParamInfo.StatusReemb_ProcPar = Me.StatusReemb_ProcPar
         End If
-        If MyBase.IsColumnNull("Frete_ProcPar") Then
-            MyBase.SetColumnNull("Frete_ProcPar")
-        Else
+        If Not MyBase.IsColumnNull("Frete_ProcPar") Then
             objDadosProcParamInfo.Frete_ProcPar = Me.Frete_ProcPar
         End If
         Return objDadosProcParamInfo

@@ -2434,84 +2434,52 @@ Public MustInherit Class _Dados_Proc
       objDados_ProcInfo.Empresa_proc = Empresa_proc
 		  objDados_ProcInfo.Num_Proc = Num_Proc
 		  objDados_ProcInfo.Obra_Proc = Obra_Proc
-	if IsColumnNull(Dados_Proc.ColumnNames.User_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.User_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.User_Proc) Then
 		objDados_ProcInfo.User_Proc = User_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.CodForn_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.CodForn_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.CodForn_Proc) Then
 		objDados_ProcInfo.CodForn_Proc = CodForn_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.Data_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.Data_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.Data_Proc) Then
 		objDados_ProcInfo.Data_Proc = Data_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.NumCot_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.NumCot_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.NumCot_Proc) Then
 		objDados_ProcInfo.NumCot_Proc = NumCot_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.TipoDoc_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.TipoDoc_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.TipoDoc_Proc) Then
 		objDados_ProcInfo.TipoDoc_Proc = TipoDoc_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.IntExt_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.IntExt_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.IntExt_Proc) Then
 		objDados_ProcInfo.IntExt_Proc = IntExt_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.ObrFiscal_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.ObrFiscal_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.ObrFiscal_Proc) Then
 		objDados_ProcInfo.ObrFiscal_Proc = ObrFiscal_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.Contato_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.Contato_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.Contato_Proc) Then
 		objDados_ProcInfo.Contato_Proc = Contato_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.CodMed_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.CodMed_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.CodMed_Proc) Then
 		objDados_ProcInfo.CodMed_Proc = CodMed_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.EmpPaga_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.EmpPaga_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.EmpPaga_Proc) Then
 		objDados_ProcInfo.EmpPaga_Proc = EmpPaga_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.EmpFatura_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.EmpFatura_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.EmpFatura_Proc) Then
 		objDados_ProcInfo.EmpFatura_Proc = EmpFatura_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.Contrato_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.Contrato_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.Contrato_Proc) Then
 		objDados_ProcInfo.Contrato_Proc = Contrato_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.OrdemCompra_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.OrdemCompra_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.OrdemCompra_Proc) Then
 		objDados_ProcInfo.OrdemCompra_Proc = OrdemCompra_Proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.CategProc_proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.CategProc_proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.CategProc_proc) Then
 		objDados_ProcInfo.CategProc_proc = CategProc_proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.Anexos_proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.Anexos_proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.Anexos_proc) Then
 		objDados_ProcInfo.Anexos_proc = Anexos_proc
 	End If
-	if IsColumnNull(Dados_Proc.ColumnNames.NumEnt_Proc) Then
-		MyBase.SetColumnNull(Dados_Proc.ColumnNames.NumEnt_Proc)
-	Else
+	If Not IsColumnNull(Dados_Proc.ColumnNames.NumEnt_Proc) Then
 		objDados_ProcInfo.NumEnt_Proc = NumEnt_Proc
 	End If
     End If

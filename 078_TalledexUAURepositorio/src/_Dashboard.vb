@@ -651,24 +651,16 @@ Public MustInherit Class _Dashboard
 			objDashboardInfo.NumDashMod_dash = Me.NumDashMod_dash
 			objDashboardInfo.Nome_dash = Me.Nome_dash
 			objDashboardInfo.AtInat_dash = Me.AtInat_dash
-            If Me.IsColumnNull("UsrCad_dash") Then
-                MyBase.SetColumnNull("UsrCad_dash")
-            Else
+            If Not Me.IsColumnNull("UsrCad_dash") Then
     			objDashboardInfo.UsrCad_dash = Me.UsrCad_dash
             End If
-            If Me.IsColumnNull("DataCad_dash") Then
-                MyBase.SetColumnNull("DataCad_dash")
-            Else
+            If Not Me.IsColumnNull("DataCad_dash") Then
     			objDashboardInfo.DataCad_dash = Me.DataCad_dash
             End If
-            If Me.IsColumnNull("UsrAlt_dash") Then
-                MyBase.SetColumnNull("UsrAlt_dash")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_dash") Then
     			objDashboardInfo.UsrAlt_dash = Me.UsrAlt_dash
             End If
-            If Me.IsColumnNull("DataAlt_dash") Then
-                MyBase.SetColumnNull("DataAlt_dash")
-            Else
+            If Not Me.IsColumnNull("DataAlt_dash") Then
     			objDashboardInfo.DataAlt_dash = Me.DataAlt_dash
             End If
         End If

@@ -314,69 +314,45 @@ Partial Public MustInherit Class _DecimoTerceiro
             ' Column names here are string literals and must match DecimoTerceiroColumnNames
             ' exactly. A null column leaves the info property unassigned at its default; for
             ' example, NumProc_Dter stays 0 and DataPgto_Dter stays #12:00:00 AM#.
-            If MyBase.IsColumnNull("NumProc_Dter") Then
-                MyBase.SetColumnNull("NumProc_Dter")
-            Else
+            If Not MyBase.IsColumnNull("NumProc_Dter") Then
                 objInfo.NumProc_Dter = NumProc_Dter
             End If
-            If MyBase.IsColumnNull("LancManual_DTer") Then
-                MyBase.SetColumnNull("LancManual_DTer")
-            Else
+            If Not MyBase.IsColumnNull("LancManual_DTer") Then
                 objInfo.LancManual_DTer = LancManual_DTer
             End If
-            If MyBase.IsColumnNull("EmpresaProc_Dter") Then
-                MyBase.SetColumnNull("EmpresaProc_Dter")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaProc_Dter") Then
                 objInfo.EmpresaProc_Dter = EmpresaProc_Dter
             End If
-            If MyBase.IsColumnNull("ObraProc_Dter") Then
-                MyBase.SetColumnNull("ObraProc_Dter")
-            Else
+            If Not MyBase.IsColumnNull("ObraProc_Dter") Then
                 objInfo.ObraProc_Dter = ObraProc_Dter
             End If
-            If MyBase.IsColumnNull("DataPgto_Dter") Then
-                MyBase.SetColumnNull("DataPgto_Dter")
-            Else
+            If Not MyBase.IsColumnNull("DataPgto_Dter") Then
                 objInfo.DataPgto_Dter = DataPgto_Dter
             End If
-            If MyBase.IsColumnNull("CAP_Dter") Then
-                MyBase.SetColumnNull("CAP_Dter")
-            Else
+            If Not MyBase.IsColumnNull("CAP_Dter") Then
                 objInfo.CAP_Dter = CAP_Dter
             End If
             ' These three columns, and Reintegrado_DTer below, are copied with no null check.
             objInfo.DataPrevistaPgto_Dter = DataPrevistaPgto_Dter
             objInfo.ValSalBase_DTer = ValSalBase_DTer
             objInfo.DescontaFaltas_DTer = DescontaFaltas_DTer
-            If MyBase.IsColumnNull("CodCargo_DTer") Then
-                MyBase.SetColumnNull("CodCargo_DTer")
-            Else
+            If Not MyBase.IsColumnNull("CodCargo_DTer") Then
                 objInfo.CodCargo_DTer = CodCargo_DTer
             End If
-            If MyBase.IsColumnNull("NumFunc_DTer") Then
-                MyBase.SetColumnNull("NumFunc_DTer")
-            Else
+            If Not MyBase.IsColumnNull("NumFunc_DTer") Then
                 objInfo.NumFunc_DTer = NumFunc_DTer
             End If
-            If MyBase.IsColumnNull("CodDep_DTer") Then
-                MyBase.SetColumnNull("CodDep_DTer")
-            Else
+            If Not MyBase.IsColumnNull("CodDep_DTer") Then
                 objInfo.CodDep_DTer = CodDep_DTer
             End If
             objInfo.Reintegrado_DTer = Reintegrado_DTer
-            If MyBase.IsColumnNull("BaseBrutaIRRF_Dter") Then
-                MyBase.SetColumnNull("BaseBrutaIRRF_Dter")
-            Else
+            If Not MyBase.IsColumnNull("BaseBrutaIRRF_Dter") Then
                 objInfo.BaseBrutaIRRF_Dter = BaseBrutaIRRF_Dter
             End If
-            If MyBase.IsColumnNull("VlrDedIRRFPensao_Dter") Then
-                MyBase.SetColumnNull("VlrDedIRRFPensao_Dter")
-            Else
+            If Not MyBase.IsColumnNull("VlrDedIRRFPensao_Dter") Then
                 objInfo.VlrDedIRRFPensao_Dter = VlrDedIRRFPensao_Dter
             End If
-            If MyBase.IsColumnNull("IndicaCalculoIRRF_Dter") Then
-                MyBase.SetColumnNull("IndicaCalculoIRRF_Dter")
-            Else
+            If Not MyBase.IsColumnNull("IndicaCalculoIRRF_Dter") Then
                 objInfo.IndicaCalculoIRRF_Dter = IndicaCalculoIRRF_Dter
             End If
         End If

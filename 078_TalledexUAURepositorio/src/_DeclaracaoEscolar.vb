@@ -681,16 +681,12 @@ Public MustInherit Class _DeclaracaoEscolar
             objDeclaracaoEscolarInfo.DataDeclaracao_DecEscolar = Me.DataDeclaracao_DecEscolar
             ' A null Observacao or Anexos is not copied, so the Info keeps its own value for that
             ' property.
-            If Me.IsColumnNull(ColumnNames.Observacao_DecEscolar) Then
-                Me.SetColumnNull(ColumnNames.Observacao_DecEscolar)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Observacao_DecEscolar) Then
                 objDeclaracaoEscolarInfo.Observacao_DecEscolar = Me.Observacao_DecEscolar
             End If
             objDeclaracaoEscolarInfo.UsrAlt_DecEscolar = Me.UsrAlt_DecEscolar
             objDeclaracaoEscolarInfo.DataAlt_DecEscolar = Me.DataAlt_DecEscolar
-            If Me.IsColumnNull(ColumnNames.Anexos_DecEscolar) Then
-                Me.SetColumnNull(ColumnNames.Anexos_DecEscolar)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_DecEscolar) Then
                 objDeclaracaoEscolarInfo.Anexos_DecEscolar = Me.Anexos_DecEscolar
             End If
 

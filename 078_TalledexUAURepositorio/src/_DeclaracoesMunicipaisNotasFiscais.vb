@@ -1391,9 +1391,7 @@ Public MustInherit Class _DeclaracoesMunicipaisNotasFiscais
             EntityInfo.SituacaoNF_dmnf = Me.SituacaoNF_dmnf
             EntityInfo.DataCad_dmnf = Me.DataCad_dmnf
             ' A null UsrCad_dmnf is not copied, so the info keeps its own default for that column.
-            If Me.IsColumnNull(ColumnNames.UsrCad_dmnf) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_dmnf)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_dmnf) Then
                 EntityInfo.UsrCad_dmnf = Me.UsrCad_dmnf
             End If
         End If

@@ -522,19 +522,13 @@ Partial Public MustInherit Class _Departamentos
         If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             objInfo.Cod_cad = Me.Cod_cad
             objInfo.Descr_cad = Me.Descr_cad
-            If MyBase.IsColumnNull("Anexos_cad") Then
-                MyBase.SetColumnNull("Anexos_cad")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_cad") Then
                 objInfo.Anexos_cad = Me.Anexos_cad
             End If
-            If MyBase.IsColumnNull("UsrAlt_Cad") Then
-                MyBase.SetColumnNull("UsrAlt_Cad")
-            Else
+            If Not MyBase.IsColumnNull("UsrAlt_Cad") Then
                 objInfo.UsrAlt_Cad = Me.UsrAlt_Cad
             End If
-            If MyBase.IsColumnNull("DataAlt_Cad") Then
-                MyBase.SetColumnNull("DataAlt_Cad")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_Cad") Then
                 objInfo.DataAlt_Cad = Me.DataAlt_Cad
             End If
             objInfo.AtInat_Cad = Me.AtInat_Cad

@@ -3318,49 +3318,31 @@ Public MustInherit Class _Dependente
             objDependenteInfo.CodDepCad_Dep = Me.CodDepCad_Dep
             ' When the column is null, the info field is not assigned and keeps its
             ' DependenteInfo default. The same holds for each optional column below.
-            If Me.IsColumnNull("DataCasam_Dep") Then
-                MyBase.SetColumnNull("DataCasam_Dep")
-            Else
+            If Not Me.IsColumnNull("DataCasam_Dep") Then
                 objDependenteInfo.DataCasam_Dep = Me.DataCasam_Dep
             End If
-            If Me.IsColumnNull("CartorioNasc_Dep") Then
-                MyBase.SetColumnNull("CartorioNasc_Dep")
-            Else
+            If Not Me.IsColumnNull("CartorioNasc_Dep") Then
                 objDependenteInfo.CartorioNasc_Dep = Me.CartorioNasc_Dep
             End If
-            If Me.IsColumnNull("TermoNasc_Dep") Then
-                MyBase.SetColumnNull("TermoNasc_Dep")
-            Else
+            If Not Me.IsColumnNull("TermoNasc_Dep") Then
                 objDependenteInfo.TermoNasc_Dep = Me.TermoNasc_Dep
             End If
-            If Me.IsColumnNull("LivroNasc_Dep") Then
-                MyBase.SetColumnNull("LivroNasc_Dep")
-            Else
+            If Not Me.IsColumnNull("LivroNasc_Dep") Then
                 objDependenteInfo.LivroNasc_Dep = Me.LivroNasc_Dep
             End If
-            If Me.IsColumnNull("FolhaNasc_Dep") Then
-                MyBase.SetColumnNull("FolhaNasc_Dep")
-            Else
+            If Not Me.IsColumnNull("FolhaNasc_Dep") Then
                 objDependenteInfo.FolhaNasc_Dep = Me.FolhaNasc_Dep
             End If
-            If Me.IsColumnNull("DataCertidao_Dep") Then
-                MyBase.SetColumnNull("DataCertidao_Dep")
-            Else
+            If Not Me.IsColumnNull("DataCertidao_Dep") Then
                 objDependenteInfo.DataCertidao_Dep = Me.DataCertidao_Dep
             End If
-            If Me.IsColumnNull("DataBaixa_Dep") Then
-                MyBase.SetColumnNull("DataBaixa_Dep")
-            Else
+            If Not Me.IsColumnNull("DataBaixa_Dep") Then
                 objDependenteInfo.DataBaixa_Dep = Me.DataBaixa_Dep
             End If
-            If Me.IsColumnNull("DepIrrf_Dep") Then
-                MyBase.SetColumnNull("DepIrrf_Dep")
-            Else
+            If Not Me.IsColumnNull("DepIrrf_Dep") Then
                 objDependenteInfo.DepIrrf_Dep = Me.DepIrrf_Dep
             End If
-            If Me.IsColumnNull("DepSalFam_Dep") Then
-                MyBase.SetColumnNull("DepSalFam_Dep")
-            Else
+            If Not Me.IsColumnNull("DepSalFam_Dep") Then
                 objDependenteInfo.DepSalFam_Dep = Me.DepSalFam_Dep
             End If
             ' These four columns are copied with no null check, matching the columns AddNew
@@ -3369,55 +3351,35 @@ Public MustInherit Class _Dependente
             objDependenteInfo.UsrAlt_Dep = Me.UsrAlt_Dep
             objDependenteInfo.DataAlt_Dep = Me.DataAlt_Dep
             objDependenteInfo.Invalido_Dep = Me.Invalido_Dep
-            If Me.IsColumnNull("Situacao_Dep") Then
-                MyBase.SetColumnNull("Situacao_Dep")
-            Else
+            If Not Me.IsColumnNull("Situacao_Dep") Then
                 objDependenteInfo.Situacao_Dep = Me.Situacao_Dep
             End If
-            If Me.IsColumnNull("Permanente_Dep") Then
-                MyBase.SetColumnNull("Permanente_Dep")
-            Else
+            If Not Me.IsColumnNull("Permanente_Dep") Then
                 objDependenteInfo.Permanente_Dep = Me.Permanente_Dep
             End If
-            If Me.IsColumnNull("Universitario_Dep") Then
-                MyBase.SetColumnNull("Universitario_Dep")
-            Else
+            If Not Me.IsColumnNull("Universitario_Dep") Then
                 objDependenteInfo.Universitario_Dep = Me.Universitario_Dep
             End If
-            If Me.IsColumnNull("DataInicio_Dep") Then
-                MyBase.SetColumnNull("DataInicio_Dep")
-            Else
+            If Not Me.IsColumnNull("DataInicio_Dep") Then
                 objDependenteInfo.DataInicio_Dep = Me.DataInicio_Dep
             End If
-            If Me.IsColumnNull("DataCancelamento_Dep") Then
-                MyBase.SetColumnNull("DataCancelamento_Dep")
-            Else
+            If Not Me.IsColumnNull("DataCancelamento_Dep") Then
                 objDependenteInfo.DataCancelamento_Dep = Me.DataCancelamento_Dep
             End If
             objDependenteInfo.PensaoAlim_Dep = Me.PensaoAlim_Dep
-            If Me.IsColumnNull("Percentual_Dep") Then
-                MyBase.SetColumnNull("Percentual_Dep")
-            Else
+            If Not Me.IsColumnNull("Percentual_Dep") Then
                 objDependenteInfo.Percentual_Dep = Me.Percentual_Dep
             End If
-            If Me.IsColumnNull("Valor_Dep") Then
-                MyBase.SetColumnNull("Valor_Dep")
-            Else
+            If Not Me.IsColumnNull("Valor_Dep") Then
                 objDependenteInfo.Valor_Dep = Me.Valor_Dep
             End If
-            If Me.IsColumnNull("DtInicioPens_Dep") Then
-                MyBase.SetColumnNull("DtInicioPens_Dep")
-            Else
+            If Not Me.IsColumnNull("DtInicioPens_Dep") Then
                 objDependenteInfo.DtInicioPens_Dep = Me.DtInicioPens_Dep
             End If
-            If Me.IsColumnNull("DtTerminoPens_Dep") Then
-                MyBase.SetColumnNull("DtTerminoPens_Dep")
-            Else
+            If Not Me.IsColumnNull("DtTerminoPens_Dep") Then
                 objDependenteInfo.DtTerminoPens_Dep = Me.DtTerminoPens_Dep
             End If
-            If Me.IsColumnNull("DataBaixaIRRF_Dep") Then
-                MyBase.SetColumnNull("DataBaixaIRRF_Dep")
-            Else
+            If Not Me.IsColumnNull("DataBaixaIRRF_Dep") Then
                 objDependenteInfo.DataBaixaIRRF_Dep = Me.DataBaixaIRRF_Dep
             End If
         End If

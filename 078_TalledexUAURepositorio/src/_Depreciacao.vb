@@ -1964,69 +1964,47 @@ Public MustInherit Class _Depreciacao
 			objInfo.Cod_dep = Me.Cod_dep
 
 			' A null column is not copied, so the matching info field keeps its default value.
-			If Me.IsColumnNull("DataIncid_dep") Then
-				Me.SetColumnNull("DataIncid_dep")
-			Else
+			If Not Me.IsColumnNull("DataIncid_dep") Then
 				objInfo.DataIncid_dep = Me.DataIncid_dep
 			End If
 
-			If Me.IsColumnNull("Desc_dep") Then
-				Me.SetColumnNull("Desc_dep")
-			Else
+			If Not Me.IsColumnNull("Desc_dep") Then
 				objInfo.Desc_dep = Me.Desc_dep
 			End If
 
-			If Me.IsColumnNull("UsrCad_dep") Then
-				Me.SetColumnNull("UsrCad_dep")
-			Else
+			If Not Me.IsColumnNull("UsrCad_dep") Then
 				objInfo.UsrCad_dep = Me.UsrCad_dep
 			End If
 
-			If Me.IsColumnNull("DataCad_dep") Then
-				Me.SetColumnNull("DataCad_dep")
-			Else
+			If Not Me.IsColumnNull("DataCad_dep") Then
 				objInfo.DataCad_dep = Me.DataCad_dep
 			End If
 
-			If Me.IsColumnNull("UsrAlt_dep") Then
-				Me.SetColumnNull("UsrAlt_dep")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_dep") Then
 				objInfo.UsrAlt_dep = Me.UsrAlt_dep
 			End If
 
-			If Me.IsColumnNull("DataAlt_dep") Then
-				Me.SetColumnNull("DataAlt_dep")
-			Else
+			If Not Me.IsColumnNull("DataAlt_dep") Then
 				objInfo.DataAlt_dep = Me.DataAlt_dep
 			End If
 
-			If Me.IsColumnNull("Prazo_dep") Then
-				Me.SetColumnNull("Prazo_dep")
-			Else
+			If Not Me.IsColumnNull("Prazo_dep") Then
 				objInfo.Prazo_dep = Me.Prazo_dep
 			End If
 
-			If Me.IsColumnNull("Taxa_dep") Then
-				Me.SetColumnNull("Taxa_dep")
-			Else
+			If Not Me.IsColumnNull("Taxa_dep") Then
 				objInfo.Taxa_dep = Me.Taxa_dep
 			End If
 
-			If Me.IsColumnNull("Anexos_dep") Then
-				Me.SetColumnNull("Anexos_dep")
-			Else
+			If Not Me.IsColumnNull("Anexos_dep") Then
 				objInfo.Anexos_dep = Me.Anexos_dep
 			End If
 
-			If Me.IsColumnNull("Cap_Dep") Then
-				Me.SetColumnNull("Cap_Dep")
-			Else
+			If Not Me.IsColumnNull("Cap_Dep") Then
 				objInfo.Cap_Dep = Me.Cap_Dep
 			End If
 
-			If Me.IsColumnNull("CodDepAux_Dep") Then
-				Me.SetColumnNull("CodDepAux_Dep")
-			Else
+			If Not Me.IsColumnNull("CodDepAux_Dep") Then
 				objInfo.CodDepAux_Dep = Me.CodDepAux_Dep
 			End If
 

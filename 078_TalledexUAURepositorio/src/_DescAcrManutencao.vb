@@ -1808,41 +1808,29 @@ Public MustInherit Class _DescAcrManutencao
 
             ' Null columns are not copied, so the Info keeps its own initial value for them.
             ' NumSeq, NumMnt, NumPatMnt, Valor and Tipo are always copied.
-            If Me.IsColumnNull(ColumnNames.EmpDescCot_DescAcrMnt) Then
-                Me.SetColumnNull(ColumnNames.EmpDescCot_DescAcrMnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpDescCot_DescAcrMnt) Then
                 objInfo.EmpDescCot_DescAcrMnt = Me.EmpDescCot_DescAcrMnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodFornDescCot_DescAcrMnt) Then
-                Me.SetColumnNull(ColumnNames.CodFornDescCot_DescAcrMnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodFornDescCot_DescAcrMnt) Then
                 objInfo.CodFornDescCot_DescAcrMnt = Me.CodFornDescCot_DescAcrMnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.NumCotDescCot_DescAcrMnt) Then
-                Me.SetColumnNull(ColumnNames.NumCotDescCot_DescAcrMnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumCotDescCot_DescAcrMnt) Then
                 objInfo.NumCotDescCot_DescAcrMnt = Me.NumCotDescCot_DescAcrMnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.NumSimDescCot_DescAcrMnt) Then
-                Me.SetColumnNull(ColumnNames.NumSimDescCot_DescAcrMnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumSimDescCot_DescAcrMnt) Then
                 objInfo.NumSimDescCot_DescAcrMnt = Me.NumSimDescCot_DescAcrMnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.CondicaoDescCot_DescAcrMnt) Then
-                Me.SetColumnNull(ColumnNames.CondicaoDescCot_DescAcrMnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CondicaoDescCot_DescAcrMnt) Then
                 objInfo.CondicaoDescCot_DescAcrMnt = Me.CondicaoDescCot_DescAcrMnt
             End If
 
             objInfo.Tipo_DescAcrMnt = Me.Tipo_DescAcrMnt
 
-            If Me.IsColumnNull(ColumnNames.TipoDescCot_DescAcrMnt) Then
-                Me.SetColumnNull(ColumnNames.TipoDescCot_DescAcrMnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoDescCot_DescAcrMnt) Then
                 objInfo.TipoDescCot_DescAcrMnt = Me.TipoDescCot_DescAcrMnt
             End If
 

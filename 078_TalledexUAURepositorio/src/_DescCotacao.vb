@@ -1436,24 +1436,16 @@ Public MustInherit Class _DescCotacao
             objDescCotacaoInfo.NumSim_DescCot = Me.NumSim_DescCot
             objDescCotacaoInfo.Condicao_DescCot = Me.Condicao_DescCot
             ' For a null column the matching info field is left unassigned.
-            If Me.IsColumnNull(ColumnNames.Desconto_DescCot) Then
-                Me.SetColumnNull(ColumnNames.Desconto_DescCot)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Desconto_DescCot) Then
                 objDescCotacaoInfo.Desconto_DescCot = Me.Desconto_DescCot
             End If
-            If Me.IsColumnNull(ColumnNames.Descricao_DescCot) Then
-                Me.SetColumnNull(ColumnNames.Descricao_DescCot)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Descricao_DescCot) Then
                 objDescCotacaoInfo.Descricao_DescCot = Me.Descricao_DescCot
             End If
-            If Me.IsColumnNull(ColumnNames.HistLanc_DescCot) Then
-                Me.SetColumnNull(ColumnNames.HistLanc_DescCot)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.HistLanc_DescCot) Then
                 objDescCotacaoInfo.HistLanc_DescCot = Me.HistLanc_DescCot
             End If
-            If Me.IsColumnNull(ColumnNames.Cap_DescCot) Then
-                Me.SetColumnNull(ColumnNames.Cap_DescCot)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Cap_DescCot) Then
                 objDescCotacaoInfo.Cap_DescCot = Me.Cap_DescCot
             End If
             objDescCotacaoInfo.DataAlt_DescCot = Me.DataAlt_DescCot

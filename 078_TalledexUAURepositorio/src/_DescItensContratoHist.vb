@@ -2502,63 +2502,43 @@ Public MustInherit Class _DescItensContratoHist
             objDescItensContratoHistInfo.Cod_DescIHist=Me.Cod_DescIHist
             ' A null column is not copied, so the Info keeps its own state for it. The key columns
             ' and FornProcPrincipal_DescIHist are copied without a null test.
-            If (Me.IsColumnNull("Taxa_descIHist")) Then
-                Me.SetColumnNull("Taxa_descIHist")
-            Else
+            If Not Me.IsColumnNull("Taxa_descIHist") Then
                 objDescItensContratoHistInfo.Taxa_descIHist=Me.Taxa_descIHist
             End If
 
-            If (Me.IsColumnNull("DtCriacao_descIHist")) Then
-                Me.SetColumnNull("DtCriacao_descIHist")
-            Else
+            If Not Me.IsColumnNull("DtCriacao_descIHist") Then
                 objDescItensContratoHistInfo.DtCriacao_descIHist=Me.DtCriacao_descIHist
             End If
 
-            If (Me.IsColumnNull("Venc_descIHist")) Then
-                Me.SetColumnNull("Venc_descIHist")
-            Else
+            If Not Me.IsColumnNull("Venc_descIHist") Then
                 objDescItensContratoHistInfo.Venc_descIHist=Me.Venc_descIHist
             End If
 
-            If (Me.IsColumnNull("ItemProc_descIHist")) Then
-                Me.SetColumnNull("ItemProc_descIHist")
-            Else
+            If Not Me.IsColumnNull("ItemProc_descIHist") Then
                 objDescItensContratoHistInfo.ItemProc_descIHist=Me.ItemProc_descIHist
             End If
 
-            If (Me.IsColumnNull("Forn_descIHist")) Then
-                Me.SetColumnNull("Forn_descIHist")
-            Else
+            If Not Me.IsColumnNull("Forn_descIHist") Then
                 objDescItensContratoHistInfo.Forn_descIHist=Me.Forn_descIHist
             End If
 
-            If (Me.IsColumnNull("CAP_descIHist")) Then
-                Me.SetColumnNull("CAP_descIHist")
-            Else
+            If Not Me.IsColumnNull("CAP_descIHist") Then
                 objDescItensContratoHistInfo.CAP_descIHist=Me.CAP_descIHist
             End If
 
-            If (Me.IsColumnNull("Quem_descIHist")) Then
-                Me.SetColumnNull("Quem_descIHist")
-            Else
+            If Not Me.IsColumnNull("Quem_descIHist") Then
                 objDescItensContratoHistInfo.Quem_descIHist=Me.Quem_descIHist
             End If
 
-            If (Me.IsColumnNull("CodigoCmf_descIHist")) Then
-                Me.SetColumnNull("CodigoCmf_descIHist")
-            Else
+            If Not Me.IsColumnNull("CodigoCmf_descIHist") Then
                 objDescItensContratoHistInfo.CodigoCmf_descIHist=Me.CodigoCmf_descIHist
             End If
 
-            If (Me.IsColumnNull("ChqNominal_descIHist")) Then
-                Me.SetColumnNull("ChqNominal_descIHist")
-            Else
+            If Not Me.IsColumnNull("ChqNominal_descIHist") Then
                 objDescItensContratoHistInfo.ChqNominal_descIHist=Me.ChqNominal_descIHist
             End If
 
-            If (Me.IsColumnNull("Valor_descIHist")) Then
-                Me.SetColumnNull("Valor_descIHist")
-            Else
+            If Not Me.IsColumnNull("Valor_descIHist") Then
                 objDescItensContratoHistInfo.Valor_descIHist=Me.Valor_descIHist
             End If
 

@@ -1310,51 +1310,35 @@ objDescMedicaoInfo.Empresa_DescM= Me.[Empresa_DescM]
 objDescMedicaoInfo.Contrato_DescM= Me.[Contrato_DescM]
 objDescMedicaoInfo.CodMed_DescM= Me.[CodMed_DescM]
 objDescMedicaoInfo.NumDescMed_DescM= Me.[NumDescMed_DescM]
-If Me.IsColumnNull(ColumnNames.Valor_DescM) Then 
-   Me.SetColumnNull(ColumnNames.Valor_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.Valor_DescM) Then
 	objDescMedicaoInfo.Valor_DescM= Me.[Valor_DescM]
 End If
 
-If Me.IsColumnNull(ColumnNames.Obs_DescM) Then 
-   Me.SetColumnNull(ColumnNames.Obs_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.Obs_DescM) Then
 	objDescMedicaoInfo.Obs_DescM= Me.[Obs_DescM]
 End If
 
-If Me.IsColumnNull(ColumnNames.CalcDesc_DescM) Then 
-   Me.SetColumnNull(ColumnNames.CalcDesc_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.CalcDesc_DescM) Then
 	objDescMedicaoInfo.CalcDesc_DescM= Me.[CalcDesc_DescM]
 End If
 
-If Me.IsColumnNull(ColumnNames.Tipo_DescM) Then 
-   Me.SetColumnNull(ColumnNames.Tipo_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.Tipo_DescM) Then
 	objDescMedicaoInfo.Tipo_DescM= Me.[Tipo_DescM]
 End If
 
-If Me.IsColumnNull(ColumnNames.CodMedOrigem_DescM) Then 
-   Me.SetColumnNull(ColumnNames.CodMedOrigem_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.CodMedOrigem_DescM) Then
 	objDescMedicaoInfo.CodMedOrigem_DescM= Me.[CodMedOrigem_DescM]
 End If
 
-If Me.IsColumnNull(ColumnNames.CodDescI_DescM) Then 
-   Me.SetColumnNull(ColumnNames.CodDescI_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.CodDescI_DescM) Then
 	objDescMedicaoInfo.CodDescI_DescM= Me.[CodDescI_DescM]
 End If
 
-If Me.IsColumnNull(ColumnNames.TaxaDescI_DescM) Then 
-   Me.SetColumnNull(ColumnNames.TaxaDescI_DescM)
-Else
+If Not Me.IsColumnNull(ColumnNames.TaxaDescI_DescM) Then
 	objDescMedicaoInfo.TaxaDescI_DescM= Me.[TaxaDescI_DescM]
 End If
 
-   If Me.IsColumnNull(ColumnNames.Item_descM) Then
-       Me.SetColumnNull(ColumnNames.Item_descM)
-   Else
+   If Not Me.IsColumnNull(ColumnNames.Item_descM) Then
        objDescMedicaoInfo.Item_descM = Me.[Item_descM]
    End If
 

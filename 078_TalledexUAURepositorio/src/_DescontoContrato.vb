@@ -1021,9 +1021,7 @@ Public MustInherit Class _DescontoContrato
             ' A column that is null in the current row is not copied, so the info object keeps
             ' whatever its constructor set for that field. Callers that need to tell null from
             ' a real value check IsColumnNull on the entity, not on the returned object.
-            If MyBase.IsColumnNull(ColumnNames.Descr_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.Descr_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Descr_DescCon) Then
                 objInfo.Descr_DescCon = Me.Descr_DescCon
             End If
             ' AtInat_DescCon, Tipo_DescCon, Valor_DescCon, TipoPgto_DescCon,
@@ -1032,68 +1030,44 @@ Public MustInherit Class _DescontoContrato
             ' AddNew. Adding a null check to one of them here and not there makes the two
             ' copies disagree.
             objInfo.AtInat_DescCon = Me.AtInat_DescCon
-            If MyBase.IsColumnNull(ColumnNames.Taxa_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.Taxa_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Taxa_DescCon) Then
                 objInfo.Taxa_DescCon = Me.Taxa_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.Venc_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.Venc_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Venc_DescCon) Then
                 objInfo.Venc_DescCon = Me.Venc_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.ItemProc_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.ItemProc_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ItemProc_DescCon) Then
                 objInfo.ItemProc_DescCon = Me.ItemProc_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.Forn_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.Forn_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Forn_DescCon) Then
                 objInfo.Forn_DescCon = Me.Forn_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.Cap_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.Cap_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Cap_DescCon) Then
                 objInfo.Cap_DescCon = Me.Cap_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.DataCad_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.DataCad_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataCad_DescCon) Then
                 objInfo.DataCad_DescCon = Me.DataCad_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.UsrCad_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.UsrCad_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrCad_DescCon) Then
                 objInfo.UsrCad_DescCon = Me.UsrCad_DescCon
             End If
             objInfo.Tipo_DescCon = Me.Tipo_DescCon
-            If MyBase.IsColumnNull(ColumnNames.CodigoCmf_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.CodigoCmf_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodigoCmf_DescCon) Then
                 objInfo.CodigoCmf_DescCon = Me.CodigoCmf_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.ChqNominal_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.ChqNominal_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ChqNominal_DescCon) Then
                 objInfo.ChqNominal_DescCon = Me.ChqNominal_DescCon
             End If
             objInfo.Valor_DescCon = Me.Valor_DescCon
             objInfo.TipoPgto_DescCon = Me.TipoPgto_DescCon
-            If MyBase.IsColumnNull(ColumnNames.NumImp_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.NumImp_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumImp_DescCon) Then
                 objInfo.NumImp_DescCon = Me.NumImp_DescCon
             End If
             objInfo.FornProcPrincipal_DescCon = Me.FornProcPrincipal_DescCon
-            If MyBase.IsColumnNull(ColumnNames.HistLanc_DescCon) Then
-                MyBase.SetColumnNull(ColumnNames.HistLanc_DescCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.HistLanc_DescCon) Then
                 objInfo.HistLanc_DescCon = Me.HistLanc_DescCon
             End If
-            If MyBase.IsColumnNull(ColumnNames.HistLancPago_descCon) Then
-                MyBase.SetColumnNull(ColumnNames.HistLancPago_descCon)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.HistLancPago_descCon) Then
                 objInfo.HistLancPago_descCon = Me.HistLancPago_descCon
             End If
             objInfo.GeraTributoSobreRetencao_DescCon = Me.GeraTributoSobreRetencao_DescCon

@@ -2579,9 +2579,7 @@ Public Class JoinClause
             objDescontoCustasInfo.CobrarCPMF_Dct = Me.CobrarCPMF_Dct
             ' A null Obs_Dct is left unset on the info instead of being read through the typed
             ' getter.
-            If Me.IsColumnNull("Obs_Dct") Then
-                Me.SetColumnNull("Obs_Dct")
-            Else
+            If Not Me.IsColumnNull("Obs_Dct") Then
                 objDescontoCustasInfo.Obs_Dct = Me.Obs_Dct
             End If
             objDescontoCustasInfo.CapRepasse_dct = Me.CapRepasse_dct

@@ -527,9 +527,7 @@ Public MustInherit Class _Desenvolvedores
             objInfo.Nome_des = Me.Nome_des            
             ' When NumVerAPI_des is null, the returned object's NumVerAPI_des is left
             ' unassigned.
-            If Me.IsColumnNull(ColumnNames.NumVerAPI_des) Then            
-                Me.SetColumnNull(ColumnNames.NumVerAPI_des)            
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumVerAPI_des) Then
                 objInfo.NumVerAPI_des = Me.NumVerAPI_des            
             End If
         End If            

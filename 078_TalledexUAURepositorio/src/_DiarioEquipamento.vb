@@ -2854,55 +2854,37 @@ Public MustInherit Class _DiarioEquipamento
 			objDiarioEquipamentoInfo.NumSeq_DiaEqu = Me.NumSeq_DiaEqu
 			objDiarioEquipamentoInfo.DataSaida_DiaEqu = Me.DataSaida_DiaEqu
 			objDiarioEquipamentoInfo.HorimetroSaida_DiaEqu = Me.HorimetroSaida_DiaEqu
-			If Me.IsColumnNull(ColumnNames.DataRetorno_DiaEqu) Then
-				SetColumnNull(ColumnNames.DataRetorno_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataRetorno_DiaEqu) Then
 				objDiarioEquipamentoInfo.DataRetorno_DiaEqu = Me.DataRetorno_DiaEqu
 			End If
-			If Me.IsColumnNull(ColumnNames.HorimetroRetorno_DiaEqu) Then
-				SetColumnNull(ColumnNames.HorimetroRetorno_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.HorimetroRetorno_DiaEqu) Then
 				objDiarioEquipamentoInfo.HorimetroRetorno_DiaEqu = Me.HorimetroRetorno_DiaEqu
 			End If
 			objDiarioEquipamentoInfo.Origem_DiaEqu = Me.Origem_DiaEqu
-			If Me.IsColumnNull(ColumnNames.Destino_DiaEqu) Then
-				SetColumnNull(ColumnNames.Destino_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Destino_DiaEqu) Then
 				objDiarioEquipamentoInfo.Destino_DiaEqu = Me.Destino_DiaEqu
 			End If
 			objDiarioEquipamentoInfo.DescServ_DiaEqu = Me.DescServ_DiaEqu
 			objDiarioEquipamentoInfo.CodOperador_DiaEqu = Me.CodOperador_DiaEqu
 			objDiarioEquipamentoInfo.UsrCad_DiaEqu = Me.UsrCad_DiaEqu
 			objDiarioEquipamentoInfo.DataCad_DiaEqu = Me.DataCad_DiaEqu
-			If Me.IsColumnNull(ColumnNames.UsrAlt_DiaEqu) Then
-				SetColumnNull(ColumnNames.UsrAlt_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAlt_DiaEqu) Then
 				objDiarioEquipamentoInfo.UsrAlt_DiaEqu = Me.UsrAlt_DiaEqu
 			End If
-			If Me.IsColumnNull(ColumnNames.DataAlt_DiaEqu) Then
-				SetColumnNull(ColumnNames.DataAlt_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_DiaEqu) Then
 				objDiarioEquipamentoInfo.DataAlt_DiaEqu = Me.DataAlt_DiaEqu
 			End If
 			objDiarioEquipamentoInfo.AprovDesap_DiaEqu = Me.AprovDesap_DiaEqu
-			If Me.IsColumnNull(ColumnNames.UsrAprov_DiaEqu) Then
-				SetColumnNull(ColumnNames.UsrAprov_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAprov_DiaEqu) Then
 				objDiarioEquipamentoInfo.UsrAprov_DiaEqu = Me.UsrAprov_DiaEqu
 			End If
-			If Me.IsColumnNull(ColumnNames.DataAprov_DiaEqu) Then
-				SetColumnNull(ColumnNames.DataAprov_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAprov_DiaEqu) Then
 				objDiarioEquipamentoInfo.DataAprov_DiaEqu = Me.DataAprov_DiaEqu
 			End If
-			If Me.IsColumnNull(ColumnNames.EmpObrLotacao_DiaEqu) Then
-				SetColumnNull(ColumnNames.EmpObrLotacao_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.EmpObrLotacao_DiaEqu) Then
 				objDiarioEquipamentoInfo.EmpObrLotacao_DiaEqu = Me.EmpObrLotacao_DiaEqu
 			End If
-			If Me.IsColumnNull(ColumnNames.CodObrLotacao_DiaEqu) Then
-				SetColumnNull(ColumnNames.CodObrLotacao_DiaEqu)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodObrLotacao_DiaEqu) Then
 				objDiarioEquipamentoInfo.CodObrLotacao_DiaEqu = Me.CodObrLotacao_DiaEqu
 			End If
 

@@ -1352,20 +1352,14 @@ Public MustInherit Class _DiarioObra
 				objDiarioObraInfo.Obra_dob = Me.Obra_dob
 				objDiarioObraInfo.Empresa_dob = Me.Empresa_dob
 			' Null columns are left unset in the returned object rather than copied.
-			If Me.IsColumnNull("Data_dob") Then
-				Me.SetColumnNull("Data_dob")
-			Else
+			If Not Me.IsColumnNull("Data_dob") Then
 				objDiarioObraInfo.Data_dob = Me.Data_dob
 			End If
-			If Me.IsColumnNull("Anexos_dob") Then
-				Me.SetColumnNull("Anexos_dob")
-			Else
+			If Not Me.IsColumnNull("Anexos_dob") Then
 				objDiarioObraInfo.Anexos_dob = Me.Anexos_dob
 			End If
 				objDiarioObraInfo.UsrCad_dob = Me.UsrCad_dob
-			If Me.IsColumnNull("Status_dob") Then
-				Me.SetColumnNull("Status_dob")
-			Else
+			If Not Me.IsColumnNull("Status_dob") Then
 				objDiarioObraInfo.Status_dob = Me.Status_dob
 			End If
 				objDiarioObraInfo.Num_dob = Me.Num_dob

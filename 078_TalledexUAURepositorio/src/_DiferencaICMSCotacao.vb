@@ -1696,15 +1696,11 @@ MustInherit Public Class _DiferencaICMSCotacao
 
 			' A NULL percentage or value is left unset on the Info, so the caller can tell it
 			' apart from a stored zero.
-			If Me.IsColumnNull("PorcDifICMS_dic") Then
-				Me.SetColumnNull("PorcDifICMS_dic")
-			Else
+			If Not Me.IsColumnNull("PorcDifICMS_dic") Then
 				objDiferencaICMSCotacaoInfo.PorcDifICMS_dic = PorcDifICMS_dic
 			End If
 
-			If Me.IsColumnNull("ValorDifICMS_dic") Then
-				Me.SetColumnNull("ValorDifICMS_dic")
-			Else
+			If Not Me.IsColumnNull("ValorDifICMS_dic") Then
 				objDiferencaICMSCotacaoInfo.ValorDifICMS_dic = ValorDifICMS_dic
 			End If
 

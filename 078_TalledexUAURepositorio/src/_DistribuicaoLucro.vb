@@ -868,48 +868,32 @@ Public MustInherit Class _DistribuicaoLucro
         If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             obj.Id_dl = Me.Id_dl
             obj.TipoContrato_dl = Me.TipoContrato_dl
-            If IsColumnNull("Empresa_dl") Then
-                MyBase.SetColumnNull("Empresa_dl")
-            Else
+            If Not IsColumnNull("Empresa_dl") Then
                 obj.Empresa_dl = Me.Empresa_dl
             End If
-            If IsColumnNull("Obra_dl") Then
-                MyBase.SetColumnNull("Obra_dl")
-            Else
+            If Not IsColumnNull("Obra_dl") Then
                 obj.Obra_dl = Me.Obra_dl
             End If
-            If IsColumnNull("ItemProc_dl") Then
-                MyBase.SetColumnNull("ItemProc_dl")
-            Else
+            If Not IsColumnNull("ItemProc_dl") Then
                 obj.ItemProc_dl = Me.ItemProc_dl
             End If
-            If IsColumnNull("ItemSI_dl") Then
-                MyBase.SetColumnNull("ItemSI_dl")
-            Else
+            If Not IsColumnNull("ItemSI_dl") Then
                 obj.ItemSI_dl = Me.ItemSI_dl
             End If
-            If IsColumnNull("HistProcPag_dl") Then
-                MyBase.SetColumnNull("HistProcPag_dl")
-            Else
+            If Not IsColumnNull("HistProcPag_dl") Then
                 obj.HistProcPag_dl = Me.HistProcPag_dl
             End If
-            If IsColumnNull("HistTransf_dl") Then
-                MyBase.SetColumnNull("HistTransf_dl")
-            Else
+            If Not IsColumnNull("HistTransf_dl") Then
                 obj.HistTransf_dl = Me.HistTransf_dl
             End If
             obj.UsrCad_dl = Me.UsrCad_dl
             obj.DataCad_dl = Me.DataCad_dl
             obj.CapDebito_dl = Me.CapDebito_dl
             obj.CategMovFin_dl = Me.CategMovFin_dl
-            If IsColumnNull("NumContratoEspecial_dl") Then
-                MyBase.SetColumnNull("NumContratoEspecial_dl")
-            Else
+            If Not IsColumnNull("NumContratoEspecial_dl") Then
                 obj.NumContratoEspecial_dl = Me.NumContratoEspecial_dl
             End If
-            If IsColumnNull("GerarDocFiscalAutomatico_dl") Then
-                MyBase.SetColumnNull("GerarDocFiscalAutomatico_dl")
-            Else
+            If Not IsColumnNull("GerarDocFiscalAutomatico_dl") Then
                 obj.GerarDocFiscalAutomatico_dl = Me.GerarDocFiscalAutomatico_dl
             End If
             

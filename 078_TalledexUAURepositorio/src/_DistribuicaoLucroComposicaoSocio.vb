@@ -822,15 +822,11 @@ Public MustInherit Class _DistribuicaoLucroComposicaoSocio : Inherits SqlClientE
 
             ' A null EmpresaSocio_dlcs or CodPesSocio_dlcs is not copied, so the info field
             ' keeps its default.
-            If Me.IsColumnNull(ColumnNames.EmpresaSocio_dlcs) Then
-                Me.SetColumnNull(ColumnNames.EmpresaSocio_dlcs)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaSocio_dlcs) Then
                 objDistribuicaoLucroComposicaoSocio.EmpresaSocio_dlcs = Me.EmpresaSocio_dlcs
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodPesSocio_dlcs) Then
-                Me.SetColumnNull(ColumnNames.CodPesSocio_dlcs)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodPesSocio_dlcs) Then
                 objDistribuicaoLucroComposicaoSocio.CodPesSocio_dlcs = Me.CodPesSocio_dlcs
             End If
 

@@ -1384,20 +1384,14 @@ Public MustInherit Class _DistribuicaoLucroGerada
 
 			objDistribuicaoLucroGeradaInfo.Id_dlg = Id_dlg
 			objDistribuicaoLucroGeradaInfo.Iddl_dlg = Iddl_dlg
-			If MyBase.IsColumnNull(ColumnNames.UsrCad_dlg) Then
-				MyBase.SetColumnNull(ColumnNames.UsrCad_dlg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrCad_dlg) Then
 				objDistribuicaoLucroGeradaInfo.UsrCad_dlg = UsrCad_dlg
 			End If
 			objDistribuicaoLucroGeradaInfo.DataCad_dlg = DataCad_dlg
-			If MyBase.IsColumnNull(ColumnNames.UsrAprov_dlg) Then
-				MyBase.SetColumnNull(ColumnNames.UsrAprov_dlg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrAprov_dlg) Then
 				objDistribuicaoLucroGeradaInfo.UsrAprov_dlg = UsrAprov_dlg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataAprov_dlg) Then
-				MyBase.SetColumnNull(ColumnNames.DataAprov_dlg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataAprov_dlg) Then
 				objDistribuicaoLucroGeradaInfo.DataAprov_dlg = DataAprov_dlg
 			End If
 			objDistribuicaoLucroGeradaInfo.DataDistribuicao_dlg = DataDistribuicao_dlg

@@ -3587,21 +3587,15 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocio
             ' The key is copied without a null check, since it is the identity column.
             objInfo.Id_dlgs = Me.Id_dlgs
 
-            If MyBase.IsColumnNull(ColumnNames.Iddlg_dlgs) Then
-                Me.SetColumnNull(ColumnNames.Iddlg_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Iddlg_dlgs) Then
                 objInfo.Iddlg_dlgs = Me.Iddlg_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.CodPes_dlgs) Then
-                Me.SetColumnNull(ColumnNames.CodPes_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodPes_dlgs) Then
                 objInfo.CodPes_dlgs = Me.CodPes_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Empresa_dlgs) Then
-                Me.SetColumnNull(ColumnNames.Empresa_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Empresa_dlgs) Then
                 objInfo.Empresa_dlgs = Me.Empresa_dlgs
             End If
 
@@ -3617,60 +3611,42 @@ Public MustInherit Class _DistribuicaoLucroGeradaSocio
             objInfo.TipoPgto_dlgs = Me.TipoPgto_dlgs
             objInfo.StatusPgto_dlgs = Me.StatusPgto_dlgs
 
-            If MyBase.IsColumnNull(ColumnNames.ObraCreditoTranfBco_dlgs) Then
-                Me.SetColumnNull(ColumnNames.ObraCreditoTranfBco_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ObraCreditoTranfBco_dlgs) Then
                 objInfo.ObraCreditoTranfBco_dlgs = Me.ObraCreditoTranfBco_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.CapCredito_dlgs) Then
-                Me.SetColumnNull(ColumnNames.CapCredito_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CapCredito_dlgs) Then
                 objInfo.CapCredito_dlgs = Me.CapCredito_dlgs
             End If
 
             ' Copied without a null check, like the amounts above.
             objInfo.ValorDespesaSocio_dlgs = Me.ValorDespesaSocio_dlgs
 
-            If MyBase.IsColumnNull(ColumnNames.ObraInsumo_dlgs) Then
-                Me.SetColumnNull(ColumnNames.ObraInsumo_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ObraInsumo_dlgs) Then
                 objInfo.ObraInsumo_dlgs = Me.ObraInsumo_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.ItemProcesso_dlgs) Then
-                Me.SetColumnNull(ColumnNames.ItemProcesso_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ItemProcesso_dlgs) Then
                 objInfo.ItemProcesso_dlgs = Me.ItemProcesso_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.InsumoPlanejado_dlgs) Then
-                Me.SetColumnNull(ColumnNames.InsumoPlanejado_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.InsumoPlanejado_dlgs) Then
                 objInfo.InsumoPlanejado_dlgs = Me.InsumoPlanejado_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Produto_dlgs) Then
-                Me.SetColumnNull(ColumnNames.Produto_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Produto_dlgs) Then
                 objInfo.Produto_dlgs = Me.Produto_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Contrato_dlgs) Then
-                Me.SetColumnNull(ColumnNames.Contrato_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Contrato_dlgs) Then
                 objInfo.Contrato_dlgs = Me.Contrato_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Item_dlgs) Then
-                Me.SetColumnNull(ColumnNames.Item_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Item_dlgs) Then
                 objInfo.Item_dlgs = Me.Item_dlgs
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Comp_dlgs) Then
-                Me.SetColumnNull(ColumnNames.Comp_dlgs)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Comp_dlgs) Then
                 objInfo.Comp_dlgs = Me.Comp_dlgs
             End If
 

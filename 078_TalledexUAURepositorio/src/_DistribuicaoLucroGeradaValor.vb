@@ -1179,9 +1179,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValor
 
 			objDistribuicaoLucroGeradaValorInfo.Id_dlgv = Me.Id_dlgv
 
-			If Me.IsColumnNull(ColumnNames.Iddlg_dlgv) Then
-				MyBase.SetColumnNull(ColumnNames.Iddlg_dlgv)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Iddlg_dlgv) Then
 				objDistribuicaoLucroGeradaValorInfo.Iddlg_dlgv = Me.Iddlg_dlgv
 			End If
 
@@ -1189,15 +1187,11 @@ Public MustInherit Class _DistribuicaoLucroGeradaValor
 
 			objDistribuicaoLucroGeradaValorInfo.TipoValor_dlgv = Me.TipoValor_dlgv
 
-			If Me.IsColumnNull(ColumnNames.Valor_dlgv) Then
-				MyBase.SetColumnNull(ColumnNames.Valor_dlgv)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Valor_dlgv) Then
 				objDistribuicaoLucroGeradaValorInfo.Valor_dlgv = Me.Valor_dlgv
 			End If
 
-			If Me.IsColumnNull(ColumnNames.Descricao_dlgv) Then
-				MyBase.SetColumnNull(ColumnNames.Descricao_dlgv)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Descricao_dlgv) Then
 				objDistribuicaoLucroGeradaValorInfo.Descricao_dlgv = Me.Descricao_dlgv
 			End If
 

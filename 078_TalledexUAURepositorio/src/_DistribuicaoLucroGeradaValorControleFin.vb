@@ -697,9 +697,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorControleFin
 			objInfo.Id_dlgvc = Me.Id_dlgvc
 			' When this column is NULL, the info property is left unassigned, so the object
 			' keeps its own NULL state for it.
-			If MyBase.IsColumnNull("Iddlgv_dlgvc") Then
-				MyBase.SetColumnNull("Iddlgv_dlgvc")
-			Else
+			If Not MyBase.IsColumnNull("Iddlgv_dlgvc") Then
 				objInfo.Iddlgv_dlgvc = Me.Iddlgv_dlgvc
 			End If
 			objInfo.Empresa_dlgvc = Me.Empresa_dlgvc
@@ -709,9 +707,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorControleFin
 			objInfo.EntSai_dlgvc = Me.EntSai_dlgvc
 			' Same rule as Iddlgv_dlgvc: a NULL Obra_dlgvc leaves the info property
 			' unassigned.
-			If MyBase.IsColumnNull("Obra_dlgvc") Then
-				MyBase.SetColumnNull("Obra_dlgvc")
-			Else
+			If Not MyBase.IsColumnNull("Obra_dlgvc") Then
 				objInfo.Obra_dlgvc = Me.Obra_dlgvc
 			End If
 			objInfo.DataEs_dlgvc = Me.DataEs_dlgvc

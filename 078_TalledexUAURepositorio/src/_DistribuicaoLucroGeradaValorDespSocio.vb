@@ -1403,14 +1403,10 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorDespSocio
 	        objDistribuicaoLucroGeradaValorDespSocioInfo.Iddlgv_dlgvd = Me.Iddlgv_dlgvd
 		    ' A null column leaves the info field unassigned instead of copying a value.
 		    ' PercentualSocio_dlgvd and Valor_dlgvd below are read without this check.
-		    If Me.IsColumnNull("EmpresaSocio_dlgvd") Then
-			    Me.SetColumnNull("EmpresaSocio_dlgvd")
-			Else
+		    If Not Me.IsColumnNull("EmpresaSocio_dlgvd") Then
 		        objDistribuicaoLucroGeradaValorDespSocioInfo.EmpresaSocio_dlgvd = Me.EmpresaSocio_dlgvd
             End If
-		    If Me.IsColumnNull("CodPesSocio_dlgvd") Then
-			    Me.SetColumnNull("CodPesSocio_dlgvd")
-			Else
+		    If Not Me.IsColumnNull("CodPesSocio_dlgvd") Then
 		        objDistribuicaoLucroGeradaValorDespSocioInfo.CodPesSocio_dlgvd = Me.CodPesSocio_dlgvd
             End If
 	        objDistribuicaoLucroGeradaValorDespSocioInfo.PercentualSocio_dlgvd = Me.PercentualSocio_dlgvd

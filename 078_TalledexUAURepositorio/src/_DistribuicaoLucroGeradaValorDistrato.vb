@@ -1803,15 +1803,11 @@ End Class
 		objDistribuicaoLucroGeradaValorDistratoInfo.Id_dlgvd = Me.Id_dlgvd
 		' When the column is null, the info's Iddlgv_dlgvd keeps its default value. The same
 		' holds for Empresa_dlgvd below.
-		If IsColumnNull("Iddlgv_dlgvd") Then
-			MyBase.SetColumnNull("Iddlgv_dlgvd")
-		Else
+		If Not IsColumnNull("Iddlgv_dlgvd") Then
 			objDistribuicaoLucroGeradaValorDistratoInfo.Iddlgv_dlgvd = Me.Iddlgv_dlgvd
 		End If
 
-		If IsColumnNull("Empresa_dlgvd") Then
-			MyBase.SetColumnNull("Empresa_dlgvd")
-		Else
+		If Not IsColumnNull("Empresa_dlgvd") Then
 			objDistribuicaoLucroGeradaValorDistratoInfo.Empresa_dlgvd = Me.Empresa_dlgvd
 		End If
 

@@ -1655,9 +1655,7 @@ Public Sub Delete(Id_dlgvp As Int32)
        If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF) Then
            objDistribuicaoLucroGeradaValorProcessoInfo.Id_dlgvp = Me.Id_dlgvp
            ' When Iddlgv_dlgvp is NULL, the info's value is left unset.
-           If Me.IsColumnNull(ColumnNames.Iddlgv_dlgvp) Then
-               Me.SetColumnNull(ColumnNames.Iddlgv_dlgvp)
-           Else
+           If Not Me.IsColumnNull(ColumnNames.Iddlgv_dlgvp) Then
                objDistribuicaoLucroGeradaValorProcessoInfo.Iddlgv_dlgvp = Me.Iddlgv_dlgvp
            End If
            objDistribuicaoLucroGeradaValorProcessoInfo.Empresa_dlgvp = Me.Empresa_dlgvp

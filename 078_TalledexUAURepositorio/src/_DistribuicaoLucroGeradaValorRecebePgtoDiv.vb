@@ -1617,15 +1617,11 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorRecebePgtoDiv
 
 			' Only Iddlgv_dlgvr and Empresa_dlgvr are tested for null. For those two, a null
 			' leaves the Info field at its default value.
-			If Me.IsColumnNull(ColumnNames.Iddlgv_dlgvr) Then
-				Me.SetColumnNull(ColumnNames.Iddlgv_dlgvr)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Iddlgv_dlgvr) Then
 				objInfo.Iddlgv_dlgvr = Me.Iddlgv_dlgvr
 			End If
 
-			If Me.IsColumnNull(ColumnNames.Empresa_dlgvr) Then
-				Me.SetColumnNull(ColumnNames.Empresa_dlgvr)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Empresa_dlgvr) Then
 				objInfo.Empresa_dlgvr = Me.Empresa_dlgvr
 			End If
 

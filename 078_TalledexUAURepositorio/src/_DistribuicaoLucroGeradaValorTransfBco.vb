@@ -2057,29 +2057,21 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorTransfBco
             objInfo.Id_dlgvt = CType(Me.Id_dlgvt, Integer)
             ' For nullable columns that are null, the info object's field is left unassigned
             ' and keeps its own default.
-            If Me.IsColumnNull(ColumnNames.Iddlgv_dlgvt) Then
-                Me.SetColumnNull(ColumnNames.Iddlgv_dlgvt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Iddlgv_dlgvt) Then
                 objInfo.Iddlgv_dlgvt = CType(Me.Iddlgv_dlgvt, Integer)
             End If
             objInfo.Empresa_dlgvt = CType(Me.Empresa_dlgvt, Integer)
             objInfo.ContaDeb_dlgvt = CType(Me.ContaDeb_dlgvt, String)
             objInfo.BcoDeb_dlgvt = CType(Me.BcoDeb_dlgvt, Integer)
-            If Me.IsColumnNull(ColumnNames.ObraDeb_dlgvt) Then
-                Me.SetColumnNull(ColumnNames.ObraDeb_dlgvt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraDeb_dlgvt) Then
                 objInfo.ObraDeb_dlgvt = CType(Me.ObraDeb_dlgvt, String)
             End If
-            If Me.IsColumnNull(ColumnNames.EmpresaCred_dlgvt) Then
-                Me.SetColumnNull(ColumnNames.EmpresaCred_dlgvt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaCred_dlgvt) Then
                 objInfo.EmpresaCred_dlgvt = CType(Me.EmpresaCred_dlgvt, Integer)
             End If
             objInfo.BcoCred_dlgvt = CType(Me.BcoCred_dlgvt, Integer)
             objInfo.ContaCred_dlgvt = CType(Me.ContaCred_dlgvt, String)
-            If Me.IsColumnNull(ColumnNames.ObraCred_dlgvt) Then
-                Me.SetColumnNull(ColumnNames.ObraCred_dlgvt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraCred_dlgvt) Then
                 objInfo.ObraCred_dlgvt = CType(Me.ObraCred_dlgvt, String)
             End If
             objInfo.NumDoc_dlgvt = CType(Me.NumDoc_dlgvt, Integer)

@@ -970,52 +970,34 @@ Public MustInherit Class _Edificio
 			infoData.Desc_edf = Me.Desc_edf
 			infoData.UsrCad_edf = Me.UsrCad_edf
 			infoData.DataCad_edf = Me.DataCad_edf
-			If MyBase.IsColumnNull("DataConst_edf") Then
-				SetColumnNull("DataConst_edf")
-			Else
+			If Not MyBase.IsColumnNull("DataConst_edf") Then
 				infoData.DataConst_edf = Me.DataConst_edf
 			End If 
 			infoData.Andares_edf = Me.Andares_edf
 			infoData.Apartamentos_edf = Me.Apartamentos_edf
-			If MyBase.IsColumnNull("Anexos_edf") Then
-				SetColumnNull("Anexos_edf")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_edf") Then
 				infoData.Anexos_edf = Me.Anexos_edf
 			End If 
 			infoData.Elevador_edf = Me.Elevador_edf
-			If MyBase.IsColumnNull("Sindico_edf") Then
-				SetColumnNull("Sindico_edf")
-			Else
+			If Not MyBase.IsColumnNull("Sindico_edf") Then
 				infoData.Sindico_edf = Me.Sindico_edf
 			End If 
-			If MyBase.IsColumnNull("CondAntecipado_edf") Then
-				SetColumnNull("CondAntecipado_edf")
-			Else
+			If Not MyBase.IsColumnNull("CondAntecipado_edf") Then
 				infoData.CondAntecipado_edf = Me.CondAntecipado_edf
 			End If 
-			If MyBase.IsColumnNull("DiaVencCond_edf") Then
-				SetColumnNull("DiaVencCond_edf")
-			Else
+			If Not MyBase.IsColumnNull("DiaVencCond_edf") Then
 				infoData.DiaVencCond_edf = Me.DiaVencCond_edf
 			End If 
-			If MyBase.IsColumnNull("NumBrrLogBrr_edf") Then
-				SetColumnNull("NumBrrLogBrr_edf")
-			Else
+			If Not MyBase.IsColumnNull("NumBrrLogBrr_edf") Then
 				infoData.NumBrrLogBrr_edf = Me.NumBrrLogBrr_edf
 			End If 
-			If MyBase.IsColumnNull("NumLogrLogBrr_edf") Then
-				SetColumnNull("NumLogrLogBrr_edf")
-			Else
+			If Not MyBase.IsColumnNull("NumLogrLogBrr_edf") Then
 				infoData.NumLogrLogBrr_edf = Me.NumLogrLogBrr_edf
 			End If 
-			If MyBase.IsColumnNull("ComplEnd_edf") Then
-				SetColumnNull("ComplEnd_edf")
-			Else
+			If Not MyBase.IsColumnNull("ComplEnd_edf") Then
 				infoData.ComplEnd_edf = Me.ComplEnd_edf
 			End If 
-			If MyBase.IsColumnNull("ReferEnd_edf") Then
-				SetColumnNull("ReferEnd_edf")
-			Else
+			If Not MyBase.IsColumnNull("ReferEnd_edf") Then
 				infoData.ReferEnd_edf = Me.ReferEnd_edf
 			End If 
 		End If

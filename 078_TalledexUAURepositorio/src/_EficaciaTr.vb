@@ -2010,72 +2010,52 @@ Public MustInherit Class _EficaciaTr
 				
 				objEficaciaTrInfo.NumSolTre_Efic = Me.NumSolTre_Efic 
 				
-				If Me.IsColumnNull(ColumnNames.DataAvEfic_Efic) Then	
-					Me.SetColumnNull(ColumnNames.DataAvEfic_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.DataAvEfic_Efic) Then
 					objEficaciaTrInfo.DataAvEfic_Efic = Me.DataAvEfic_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.Caminho_Efic) Then	
-					Me.SetColumnNull(ColumnNames.Caminho_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Caminho_Efic) Then
 					objEficaciaTrInfo.Caminho_Efic = Me.Caminho_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.Procede_Efic) Then	
-					Me.SetColumnNull(ColumnNames.Procede_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Procede_Efic) Then
 					objEficaciaTrInfo.Procede_Efic = Me.Procede_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.Responsavel_Efic) Then	
-					Me.SetColumnNull(ColumnNames.Responsavel_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Responsavel_Efic) Then
 					objEficaciaTrInfo.Responsavel_Efic = Me.Responsavel_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.Obs_Efic) Then	
-					Me.SetColumnNull(ColumnNames.Obs_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Obs_Efic) Then
 					objEficaciaTrInfo.Obs_Efic = Me.Obs_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.UsrCad_Efic) Then	
-					Me.SetColumnNull(ColumnNames.UsrCad_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.UsrCad_Efic) Then
 					objEficaciaTrInfo.UsrCad_Efic = Me.UsrCad_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.DataCad_Efic) Then	
-					Me.SetColumnNull(ColumnNames.DataCad_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.DataCad_Efic) Then
 					objEficaciaTrInfo.DataCad_Efic = Me.DataCad_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.UsrPrev_Efic) Then	
-					Me.SetColumnNull(ColumnNames.UsrPrev_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.UsrPrev_Efic) Then
 					objEficaciaTrInfo.UsrPrev_Efic = Me.UsrPrev_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.DataPrev_Efic) Then	
-					Me.SetColumnNull(ColumnNames.DataPrev_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.DataPrev_Efic) Then
 					objEficaciaTrInfo.DataPrev_Efic = Me.DataPrev_Efic 
 				End If	
 					
 				
-				If Me.IsColumnNull(ColumnNames.Anexos_Efic) Then	
-					Me.SetColumnNull(ColumnNames.Anexos_Efic)		
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Anexos_Efic) Then
 					objEficaciaTrInfo.Anexos_Efic = Me.Anexos_Efic 
 				End If	
 					

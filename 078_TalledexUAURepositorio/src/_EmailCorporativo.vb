@@ -1144,9 +1144,7 @@ Public MustInherit Class _EmailCorporativo
     		objEmailCorporativoInfo.ServidorSMTP_EmailCorp = ServidorSMTP_EmailCorp
     		' A null NomeRemetente or Token column is left unset on the returned object, not
     		' copied as a value.
-    		If Me.IsColumnNull("NomeRemetente_EmailCorp") Then
-    			Me.SetColumnNull("NomeRemetente_EmailCorp")
-    		Else
+    		If Not Me.IsColumnNull("NomeRemetente_EmailCorp") Then
     			objEmailCorporativoInfo.NomeRemetente_EmailCorp = NomeRemetente_EmailCorp
     		End If
     		objEmailCorporativoInfo.UsuarioSMTP_EmailCorp = UsuarioSMTP_EmailCorp
@@ -1154,9 +1152,7 @@ Public MustInherit Class _EmailCorporativo
     		objEmailCorporativoInfo.DataAlt_EmailCorp = DataAlt_EmailCorp
     		objEmailCorporativoInfo.UsrAlt_EmailCorp = UsrAlt_EmailCorp
     		objEmailCorporativoInfo.TipoEnvio_EmailCorp = TipoEnvio_EmailCorp
-    		If Me.IsColumnNull("Token_EmailCorp") Then
-    			Me.SetColumnNull("Token_EmailCorp")
-    		Else
+    		If Not Me.IsColumnNull("Token_EmailCorp") Then
     			objEmailCorporativoInfo.Token_EmailCorp = Token_EmailCorp
     		End If
     		

@@ -997,21 +997,15 @@ Public MustInherit Class _EmailsBloqueados
         '
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEmailsBloqueadosInfo.Num_emb = Me.Num_emb
-            If Me.IsColumnNull(ColumnNames.Email_emb) Then
-                SetColumnNull(ColumnNames.Email_emb)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Email_emb) Then
                 objEmailsBloqueadosInfo.Email_emb = Me.Email_emb
             End If
 
-            If Me.IsColumnNull(ColumnNames.Log_emb) Then
-                SetColumnNull(ColumnNames.Log_emb)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Log_emb) Then
                 objEmailsBloqueadosInfo.Log_emb = Me.Log_emb
             End If
 
-            If Me.IsColumnNull(ColumnNames.DataCriacao_emb) Then
-                SetColumnNull(ColumnNames.DataCriacao_emb)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCriacao_emb) Then
                 objEmailsBloqueadosInfo.DataCriacao_emb = Me.DataCriacao_emb
             End If
 

@@ -281,121 +281,77 @@ Partial Public MustInherit Class _EmpFiscal
             theInfoClass.Empresa_efisc = Empresa_efisc
             ' A null column leaves the matching info property unassigned. The literal column names
             ' here must stay equal to those in EmpFiscalColumnNames.
-            If MyBase.IsColumnNull("RegTributario_efisc") Then
-                MyBase.SetColumnNull("RegTributario_efisc")
-            Else
+            If Not MyBase.IsColumnNull("RegTributario_efisc") Then
                 theInfoClass.RegTributario_efisc = RegTributario_efisc
             End If
-            If MyBase.IsColumnNull("IdentificadorSCP_efisc") Then
-                MyBase.SetColumnNull("IdentificadorSCP_efisc")
-            Else
+            If Not MyBase.IsColumnNull("IdentificadorSCP_efisc") Then
                 theInfoClass.IdentificadorSCP_efisc = IdentificadorSCP_efisc
             End If
-            If MyBase.IsColumnNull("TipoEscrituracao_efisc") Then
-                MyBase.SetColumnNull("TipoEscrituracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("TipoEscrituracao_efisc") Then
                 theInfoClass.TipoEscrituracao_efisc = TipoEscrituracao_efisc
             End If
-            If MyBase.IsColumnNull("BuscaReceitaSPED_efisc") Then
-                MyBase.SetColumnNull("BuscaReceitaSPED_efisc")
-            Else
+            If Not MyBase.IsColumnNull("BuscaReceitaSPED_efisc") Then
                 theInfoClass.BuscaReceitaSPED_efisc = BuscaReceitaSPED_efisc
             End If
-            If MyBase.IsColumnNull("ReceitaValFuturoSPED_efisc") Then
-                MyBase.SetColumnNull("ReceitaValFuturoSPED_efisc")
-            Else
+            If Not MyBase.IsColumnNull("ReceitaValFuturoSPED_efisc") Then
                 theInfoClass.ReceitaValFuturoSPED_efisc = ReceitaValFuturoSPED_efisc
             End If
-            If MyBase.IsColumnNull("CodigoArb_efisc") Then
-                MyBase.SetColumnNull("CodigoArb_efisc")
-            Else
+            If Not MyBase.IsColumnNull("CodigoArb_efisc") Then
                 theInfoClass.CodigoArb_efisc = CodigoArb_efisc
             End If
-            If MyBase.IsColumnNull("CodigoCMC_efisc") Then
-                MyBase.SetColumnNull("CodigoCMC_efisc")
-            Else
+            If Not MyBase.IsColumnNull("CodigoCMC_efisc") Then
                 theInfoClass.CodigoCMC_efisc = CodigoCMC_efisc
             End If
-            If MyBase.IsColumnNull("NumApiEntrada_efisc") Then
-                MyBase.SetColumnNull("NumApiEntrada_efisc")
-            Else
+            If Not MyBase.IsColumnNull("NumApiEntrada_efisc") Then
                 theInfoClass.NumApiEntrada_efisc = NumApiEntrada_efisc
             End If
-            If MyBase.IsColumnNull("NumApiSaida_efisc") Then
-                MyBase.SetColumnNull("NumApiSaida_efisc")
-            Else
+            If Not MyBase.IsColumnNull("NumApiSaida_efisc") Then
                 theInfoClass.NumApiSaida_efisc = NumApiSaida_efisc
             End If
             ' These three columns are read without a null check.
             theInfoClass.PorcCreditoSimplesNacional_efisc = PorcCreditoSimplesNacional_efisc
             theInfoClass.IndObrigatoriedadeECD_efisc = IndObrigatoriedadeECD_efisc
             theInfoClass.EnviarEFDReinf_efisc = EnviarEFDReinf_efisc
-            If MyBase.IsColumnNull("DataInicioValidadeReinf_efisc") Then
-                MyBase.SetColumnNull("DataInicioValidadeReinf_efisc")
-            Else
+            If Not MyBase.IsColumnNull("DataInicioValidadeReinf_efisc") Then
                 theInfoClass.DataInicioValidadeReinf_efisc = DataInicioValidadeReinf_efisc
             End If
-            If MyBase.IsColumnNull("TipoAmbienteReinf_efisc") Then
-                MyBase.SetColumnNull("TipoAmbienteReinf_efisc")
-            Else
+            If Not MyBase.IsColumnNull("TipoAmbienteReinf_efisc") Then
                 theInfoClass.TipoAmbienteReinf_efisc = TipoAmbienteReinf_efisc
             End If
             ' Read without a null check.
             theInfoClass.ContabilizaPagadora_efisc = ContabilizaPagadora_efisc
             ' Null-checked here, as in AddNew.
-            If MyBase.IsColumnNull("TipoContribuinteICMS_efisc") Then
-                MyBase.SetColumnNull("TipoContribuinteICMS_efisc")
-            Else
+            If Not MyBase.IsColumnNull("TipoContribuinteICMS_efisc") Then
                 theInfoClass.TipoContribuinteICMS_efisc = TipoContribuinteICMS_efisc
             End If
-            If MyBase.IsColumnNull("NumApiEntradaServ_efisc") Then
-                MyBase.SetColumnNull("NumApiEntradaServ_efisc")
-            Else
+            If Not MyBase.IsColumnNull("NumApiEntradaServ_efisc") Then
                 theInfoClass.NumApiEntradaServ_efisc = NumApiEntradaServ_efisc
             End If
-            If MyBase.IsColumnNull("NumApiSaidaServ_efisc") Then
-                MyBase.SetColumnNull("NumApiSaidaServ_efisc")
-            Else
+            If Not MyBase.IsColumnNull("NumApiSaidaServ_efisc") Then
                 theInfoClass.NumApiSaidaServ_efisc = NumApiSaidaServ_efisc
             End If
-            If MyBase.IsColumnNull("SerieNFSaidaServ_efisc") Then
-                MyBase.SetColumnNull("SerieNFSaidaServ_efisc")
-            Else
+            If Not MyBase.IsColumnNull("SerieNFSaidaServ_efisc") Then
                 theInfoClass.SerieNFSaidaServ_efisc = SerieNFSaidaServ_efisc
             End If
-            If MyBase.IsColumnNull("CriarDocFiscalProcApuracao_efisc") Then
-                MyBase.SetColumnNull("CriarDocFiscalProcApuracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("CriarDocFiscalProcApuracao_efisc") Then
                 theInfoClass.CriarDocFiscalProcApuracao_efisc = CriarDocFiscalProcApuracao_efisc
             End If
-            If MyBase.IsColumnNull("EspecieDocFiscalProcApuracao_efisc") Then
-                MyBase.SetColumnNull("EspecieDocFiscalProcApuracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("EspecieDocFiscalProcApuracao_efisc") Then
                 theInfoClass.EspecieDocFiscalProcApuracao_efisc = EspecieDocFiscalProcApuracao_efisc
             End If
-            If MyBase.IsColumnNull("GerarGuiaTributoApuracao_efisc") Then
-                MyBase.SetColumnNull("GerarGuiaTributoApuracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("GerarGuiaTributoApuracao_efisc") Then
                 theInfoClass.GerarGuiaTributoApuracao_efisc = GerarGuiaTributoApuracao_efisc
             End If
-            If MyBase.IsColumnNull("ParcelarPagamentoApuracao_efisc") Then
-                MyBase.SetColumnNull("ParcelarPagamentoApuracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("ParcelarPagamentoApuracao_efisc") Then
                 theInfoClass.ParcelarPagamentoApuracao_efisc = ParcelarPagamentoApuracao_efisc
             End If
-            If MyBase.IsColumnNull("QtdeParcelasPgtoApuracao_efisc") Then
-                MyBase.SetColumnNull("QtdeParcelasPgtoApuracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("QtdeParcelasPgtoApuracao_efisc") Then
                 theInfoClass.QtdeParcelasPgtoApuracao_efisc = QtdeParcelasPgtoApuracao_efisc
             End If
-            If MyBase.IsColumnNull("ValorMinimoPgtoApuracao_efisc") Then
-                MyBase.SetColumnNull("ValorMinimoPgtoApuracao_efisc")
-            Else
+            If Not MyBase.IsColumnNull("ValorMinimoPgtoApuracao_efisc") Then
                 theInfoClass.ValorMinimoPgtoApuracao_efisc = ValorMinimoPgtoApuracao_efisc
             End If
-            If MyBase.IsColumnNull("SerieNFEntradaServ_efisc") Then
-                MyBase.SetColumnNull("SerieNFEntradaServ_efisc")
-            Else
+            If Not MyBase.IsColumnNull("SerieNFEntradaServ_efisc") Then
                 theInfoClass.SerieNFEntradaServ_efisc = SerieNFEntradaServ_efisc
             End If
             ' Read without a null check, as in AddNew.

@@ -463,336 +463,209 @@ Partial Public MustInherit Class _EmpRH
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             ' Copied with no IsColumnNull test, unlike the nullable columns that follow.
             o.Empresa_erh = Empresa_erh
-            ' The string passed to IsColumnNull and SetColumnNull must match the column name
-            ' exactly. Renaming a column means changing both strings as well as the property
-            ' read in the Else branch.
-            If (IsColumnNull("NatEst_erh")) Then
-                SetColumnNull("NatEst_erh")
-            Else
+            ' The string passed to IsColumnNull must match the column name exactly. Renaming a
+            ' column means changing that string as well as the property read inside the If.
+            If Not IsColumnNull("NatEst_erh") Then
                 o.NatEst_erh = NatEst_erh
             End If
-            If (IsColumnNull("AtvEco_erh")) Then
-                SetColumnNull("AtvEco_erh")
-            Else
+            If Not IsColumnNull("AtvEco_erh") Then
                 o.AtvEco_erh = AtvEco_erh
             End If
-            If (IsColumnNull("CnaeFisc_erh")) Then
-                SetColumnNull("CnaeFisc_erh")
-            Else
+            If Not IsColumnNull("CnaeFisc_erh") Then
                 o.CnaeFisc_erh = CnaeFisc_erh
             End If
-            If (IsColumnNull("CodGPS_erh")) Then
-                SetColumnNull("CodGPS_erh")
-            Else
+            If Not IsColumnNull("CodGPS_erh") Then
                 o.CodGPS_erh = CodGPS_erh
             End If
-            If (IsColumnNull("CodFPAS_erh")) Then
-                SetColumnNull("CodFPAS_erh")
-            Else
+            If Not IsColumnNull("CodFPAS_erh") Then
                 o.CodFPAS_erh = CodFPAS_erh
             End If
-            If (IsColumnNull("CodTerc_erh")) Then
-                SetColumnNull("CodTerc_erh")
-            Else
+            If Not IsColumnNull("CodTerc_erh") Then
                 o.CodTerc_erh = CodTerc_erh
             End If
-            If (IsColumnNull("CodFGTS_erh")) Then
-                SetColumnNull("CodFGTS_erh")
-            Else
+            If Not IsColumnNull("CodFGTS_erh") Then
                 o.CodFGTS_erh = CodFGTS_erh
             End If
-            If (IsColumnNull("DtEncAtv_erh")) Then
-                SetColumnNull("DtEncAtv_erh")
-            Else
+            If Not IsColumnNull("DtEncAtv_erh") Then
                 o.DtEncAtv_erh = DtEncAtv_erh
             End If
-            If (IsColumnNull("PorcFGTS_erh")) Then
-                SetColumnNull("PorcFGTS_erh")
-            Else
+            If Not IsColumnNull("PorcFGTS_erh") Then
                 o.PorcFGTS_erh = PorcFGTS_erh
             End If
-            If (IsColumnNull("PorcEmp_erh")) Then
-                SetColumnNull("PorcEmp_erh")
-            Else
+            If Not IsColumnNull("PorcEmp_erh") Then
                 o.PorcEmp_erh = PorcEmp_erh
             End If
-            If (IsColumnNull("PorcSEBRAE_erh")) Then
-                SetColumnNull("PorcSEBRAE_erh")
-            Else
+            If Not IsColumnNull("PorcSEBRAE_erh") Then
                 o.PorcSEBRAE_erh = PorcSEBRAE_erh
             End If
-            If (IsColumnNull("PorcFAEREA_erh")) Then
-                SetColumnNull("PorcFAEREA_erh")
-            Else
+            If Not IsColumnNull("PorcFAEREA_erh") Then
                 o.PorcFAEREA_erh = PorcFAEREA_erh
             End If
-            If (IsColumnNull("PorcDPC_erh")) Then
-                SetColumnNull("PorcDPC_erh")
-            Else
+            If Not IsColumnNull("PorcDPC_erh") Then
                 o.PorcDPC_erh = PorcDPC_erh
             End If
-            If (IsColumnNull("PorcINCRA_erh")) Then
-                SetColumnNull("PorcINCRA_erh")
-            Else
+            If Not IsColumnNull("PorcINCRA_erh") Then
                 o.PorcINCRA_erh = PorcINCRA_erh
             End If
-            If (IsColumnNull("PorcSESI_erh")) Then
-                SetColumnNull("PorcSESI_erh")
-            Else
+            If Not IsColumnNull("PorcSESI_erh") Then
                 o.PorcSESI_erh = PorcSESI_erh
             End If
-            If (IsColumnNull("PorcSESC_erh")) Then
-                SetColumnNull("PorcSESC_erh")
-            Else
+            If Not IsColumnNull("PorcSESC_erh") Then
                 o.PorcSESC_erh = PorcSESC_erh
             End If
-            If (IsColumnNull("PorcSEST_erh")) Then
-                SetColumnNull("PorcSEST_erh")
-            Else
+            If Not IsColumnNull("PorcSEST_erh") Then
                 o.PorcSEST_erh = PorcSEST_erh
             End If
-            If (IsColumnNull("PorcSENAR_erh")) Then
-                SetColumnNull("PorcSENAR_erh")
-            Else
+            If Not IsColumnNull("PorcSENAR_erh") Then
                 o.PorcSENAR_erh = PorcSENAR_erh
             End If
-            If (IsColumnNull("PorcSENAI_erh")) Then
-                SetColumnNull("PorcSENAI_erh")
-            Else
+            If Not IsColumnNull("PorcSENAI_erh") Then
                 o.PorcSENAI_erh = PorcSENAI_erh
             End If
-            If (IsColumnNull("PorcSENAC_erh")) Then
-                SetColumnNull("PorcSENAC_erh")
-            Else
+            If Not IsColumnNull("PorcSENAC_erh") Then
                 o.PorcSENAC_erh = PorcSENAC_erh
             End If
-            If (IsColumnNull("PorcSENAT_erh")) Then
-                SetColumnNull("PorcSENAT_erh")
-            Else
+            If Not IsColumnNull("PorcSENAT_erh") Then
                 o.PorcSENAT_erh = PorcSENAT_erh
             End If
-            If (IsColumnNull("PorcEDUC_erh")) Then
-                SetColumnNull("PorcEDUC_erh")
-            Else
+            If Not IsColumnNull("PorcEDUC_erh") Then
                 o.PorcEDUC_erh = PorcEDUC_erh
             End If
-            If (IsColumnNull("PorcSESCOOP_erh")) Then
-                SetColumnNull("PorcSESCOOP_erh")
-            Else
+            If Not IsColumnNull("PorcSESCOOP_erh") Then
                 o.PorcSESCOOP_erh = PorcSESCOOP_erh
             End If
             ' Read without a null test, like Empresa_erh, PisPasep_erh, PorteEmp_erh,
             ' MesComercial_erh and Tipo_erh.
             o.PartcPAT_erh = PartcPAT_erh
-            If (IsColumnNull("NumeroBancoFGTS_erh")) Then
-                SetColumnNull("NumeroBancoFGTS_erh")
-            Else
+            If Not IsColumnNull("NumeroBancoFGTS_erh") Then
                 o.NumeroBancoFGTS_erh = NumeroBancoFGTS_erh
             End If
-            If (IsColumnNull("ContaBancoFGTS_erh")) Then
-                SetColumnNull("ContaBancoFGTS_erh")
-            Else
+            If Not IsColumnNull("ContaBancoFGTS_erh") Then
                 o.ContaBancoFGTS_erh = ContaBancoFGTS_erh
             End If
-            If (IsColumnNull("BancoFGTS_erh")) Then
-                SetColumnNull("BancoFGTS_erh")
-            Else
+            If Not IsColumnNull("BancoFGTS_erh") Then
                 o.BancoFGTS_erh = BancoFGTS_erh
             End If
-            If (IsColumnNull("AgenciaFGTS_erh")) Then
-                SetColumnNull("AgenciaFGTS_erh")
-            Else
+            If Not IsColumnNull("AgenciaFGTS_erh") Then
                 o.AgenciaFGTS_erh = AgenciaFGTS_erh
             End If
-            If (IsColumnNull("PorcOutros_erh")) Then
-                SetColumnNull("PorcOutros_erh")
-            Else
+            If Not IsColumnNull("PorcOutros_erh") Then
                 o.PorcOutros_erh = PorcOutros_erh
             End If
             ' PisPasep_erh and PorteEmp_erh are read without a null test. The TinyInt
             ' parameters for them are declared above.
             o.PisPasep_erh = PisPasep_erh
             o.PorteEmp_erh = PorteEmp_erh
-            If (IsColumnNull("CodPesResp_erh")) Then
-                SetColumnNull("CodPesResp_erh")
-            Else
+            If Not IsColumnNull("CodPesResp_erh") Then
                 o.CodPesResp_erh = CodPesResp_erh
             End If
-            If (IsColumnNull("CodPesDir_erh")) Then
-                SetColumnNull("CodPesDir_erh")
-            Else
+            If Not IsColumnNull("CodPesDir_erh") Then
                 o.CodPesDir_erh = CodPesDir_erh
             End If
-            If (IsColumnNull("PorcTerc_erh")) Then
-                SetColumnNull("PorcTerc_erh")
-            Else
+            If Not IsColumnNull("PorcTerc_erh") Then
                 o.PorcTerc_erh = PorcTerc_erh
             End If
-            If (IsColumnNull("PorcSAT_erh")) Then
-                SetColumnNull("PorcSAT_erh")
-            Else
+            If Not IsColumnNull("PorcSAT_erh") Then
                 o.PorcSAT_erh = PorcSAT_erh
             End If
-            If (IsColumnNull("CodEmpRE_erh")) Then
-                SetColumnNull("CodEmpRE_erh")
-            Else
+            If Not IsColumnNull("CodEmpRE_erh") Then
                 o.CodEmpRE_erh = CodEmpRE_erh
             End If
-            If (IsColumnNull("CodEmpSeqRE_erh")) Then
-                SetColumnNull("CodEmpSeqRE_erh")
-            Else
+            If Not IsColumnNull("CodEmpSeqRE_erh") Then
                 o.CodEmpSeqRE_erh = CodEmpSeqRE_erh
             End If
             ' Read without a null test, while the rate columns on either side of it are
             ' guarded.
             o.MesComercial_erh = MesComercial_erh
-            If (IsColumnNull("PorcINSSEmp_erh")) Then
-                SetColumnNull("PorcINSSEmp_erh")
-            Else
+            If Not IsColumnNull("PorcINSSEmp_erh") Then
                 o.PorcINSSEmp_erh = PorcINSSEmp_erh
             End If
-            If (IsColumnNull("MatINSS_erh")) Then
-                SetColumnNull("MatINSS_erh")
-            Else
+            If Not IsColumnNull("MatINSS_erh") Then
                 o.MatINSS_erh = MatINSS_erh
             End If
-            If (IsColumnNull("PorcMultaFGTS_erh")) Then
-                SetColumnNull("PorcMultaFGTS_erh")
-            Else
+            If Not IsColumnNull("PorcMultaFGTS_erh") Then
                 o.PorcMultaFGTS_erh = PorcMultaFGTS_erh
             End If
-            If (IsColumnNull("CodNatJur_erh")) Then
-                SetColumnNull("CodNatJur_erh")
-            Else
+            If Not IsColumnNull("CodNatJur_erh") Then
                 o.CodNatJur_erh = CodNatJur_erh
             End If
-            If (IsColumnNull("CodAtvEco_erh")) Then
-                SetColumnNull("CodAtvEco_erh")
-            Else
+            If Not IsColumnNull("CodAtvEco_erh") Then
                 o.CodAtvEco_erh = CodAtvEco_erh
             End If
-            If (IsColumnNull("EmpresaMatriz_erh")) Then
-                SetColumnNull("EmpresaMatriz_erh")
-            Else
+            If Not IsColumnNull("EmpresaMatriz_erh") Then
                 o.EmpresaMatriz_erh = EmpresaMatriz_erh
             End If
             ' Read without a null test, but TipoContabil_erh, just below, is guarded.
             o.Tipo_erh = Tipo_erh
-            If (IsColumnNull("TipoContabil_erh")) Then
-                SetColumnNull("TipoContabil_erh")
-            Else
+            If Not IsColumnNull("TipoContabil_erh") Then
                 o.TipoContabil_erh = TipoContabil_erh
             End If
-            If (IsColumnNull("NomeAgFGTS_erh")) Then
-                SetColumnNull("NomeAgFGTS_erh")
-            Else
+            If Not IsColumnNull("NomeAgFGTS_erh") Then
                 o.NomeAgFGTS_erh = NomeAgFGTS_erh
             End If
-            If (IsColumnNull("NumEndFGTS_erh")) Then
-                SetColumnNull("NumEndFGTS_erh")
-            Else
+            If Not IsColumnNull("NumEndFGTS_erh") Then
                 o.NumEndFGTS_erh = NumEndFGTS_erh
             End If
-            If (IsColumnNull("NumBrrFGTS_erh")) Then
-                SetColumnNull("NumBrrFGTS_erh")
-            Else
+            If Not IsColumnNull("NumBrrFGTS_erh") Then
                 o.NumBrrFGTS_erh = NumBrrFGTS_erh
             End If
-            If (IsColumnNull("NumLogrFGTS_erh")) Then
-                SetColumnNull("NumLogrFGTS_erh")
-            Else
+            If Not IsColumnNull("NumLogrFGTS_erh") Then
                 o.NumLogrFGTS_erh = NumLogrFGTS_erh
             End If
-            If (IsColumnNull("NatDeclarante_erh")) Then
-                SetColumnNull("NatDeclarante_erh")
-            Else
+            If Not IsColumnNull("NatDeclarante_erh") Then
                 o.NatDeclarante_erh = NatDeclarante_erh
             End If
-            If (IsColumnNull("CodPesRespFolha_erh")) Then
-                SetColumnNull("CodPesRespFolha_erh")
-            Else
+            If Not IsColumnNull("CodPesRespFolha_erh") Then
                 o.CodPesRespFolha_erh = CodPesRespFolha_erh
             End If
-            If (IsColumnNull("CentralizarFGTS_erh")) Then
-                SetColumnNull("CentralizarFGTS_erh")
-            Else
+            If Not IsColumnNull("CentralizarFGTS_erh") Then
                 o.CentralizarFGTS_erh = CentralizarFGTS_erh
             End If
-            If (IsColumnNull("DataMesFolha_erh")) Then
-                SetColumnNull("DataMesFolha_erh")
-            Else
+            If Not IsColumnNull("DataMesFolha_erh") Then
                 o.DataMesFolha_erh = DataMesFolha_erh
             End If
-            If (IsColumnNull("DataUltMes_erh")) Then
-                SetColumnNull("DataUltMes_erh")
-            Else
+            If Not IsColumnNull("DataUltMes_erh") Then
                 o.DataUltMes_erh = DataUltMes_erh
             End If
-            If (IsColumnNull("UsrAprovMesFolha_erh")) Then
-                SetColumnNull("UsrAprovMesFolha_erh")
-            Else
+            If Not IsColumnNull("UsrAprovMesFolha_erh") Then
                 o.UsrAprovMesFolha_erh = UsrAprovMesFolha_erh
             End If
-            If (IsColumnNull("DataAprovMesFolha_erh")) Then
-                SetColumnNull("DataAprovMesFolha_erh")
-            Else
+            If Not IsColumnNull("DataAprovMesFolha_erh") Then
                 o.DataAprovMesFolha_erh = DataAprovMesFolha_erh
             End If
-            If (IsColumnNull("PorcFAP_erh")) Then
-                SetColumnNull("PorcFAP_erh")
-            Else
+            If Not IsColumnNull("PorcFAP_erh") Then
                 o.PorcFAP_erh = PorcFAP_erh
             End If
-            If (IsColumnNull("NumProcFAP_erh")) Then
-                SetColumnNull("NumProcFAP_erh")
-            Else
+            If Not IsColumnNull("NumProcFAP_erh") Then
                 o.NumProcFAP_erh = NumProcFAP_erh
             End If
-            If (IsColumnNull("NumProcRAT_erh")) Then
-                SetColumnNull("NumProcRAT_erh")
-            Else
+            If Not IsColumnNull("NumProcRAT_erh") Then
                 o.NumProcRAT_erh = NumProcRAT_erh
             End If
-            If (IsColumnNull("CodTercsSusp_erh")) Then
-                SetColumnNull("CodTercsSusp_erh")
-            Else
+            If Not IsColumnNull("CodTercsSusp_erh") Then
                 o.CodTercsSusp_erh = CodTercsSusp_erh
             End If
-            If (IsColumnNull("IndContribuicao_erh")) Then
-                SetColumnNull("IndContribuicao_erh")
-            Else
+            If Not IsColumnNull("IndContribuicao_erh") Then
                 o.IndContribuicao_erh = IndContribuicao_erh
             End If
-            If (IsColumnNull("TipoLotacaoTrib_erh")) Then
-                SetColumnNull("TipoLotacaoTrib_erh")
-            Else
+            If Not IsColumnNull("TipoLotacaoTrib_erh") Then
                 o.TipoLotacaoTrib_erh = TipoLotacaoTrib_erh
             End If
-            If (IsColumnNull("DtProducaoeSocial_erh")) Then
-                SetColumnNull("DtProducaoeSocial_erh")
-            Else
+            If Not IsColumnNull("DtProducaoeSocial_erh") Then
                 o.DtProducaoeSocial_erh = DtProducaoeSocial_erh
             End If
-            If (IsColumnNull("EnviarESocial_erh")) Then
-                SetColumnNull("EnviarESocial_erh")
-            Else
+            If Not IsColumnNull("EnviarESocial_erh") Then
                 o.EnviarESocial_erh = EnviarESocial_erh
             End If
-            If (IsColumnNull("TipoAmbienteES_erh")) Then
-                SetColumnNull("TipoAmbienteES_erh")
-            Else
+            If Not IsColumnNull("TipoAmbienteES_erh") Then
                 o.TipoAmbienteES_erh = TipoAmbienteES_erh
             End If
             ' DataInicio_erh and PorcContribSocialFGTS_erh follow the same null pattern.
             ' Neither has a parameter in the Parameters block of this file.
-            If (IsColumnNull("DataInicio_erh")) Then
-                SetColumnNull("DataInicio_erh")
-            Else
+            If Not IsColumnNull("DataInicio_erh") Then
                 o.DataInicio_erh = DataInicio_erh
             End If
-            If (IsColumnNull("PorcContribSocialFGTS_erh")) Then
-                SetColumnNull("PorcContribSocialFGTS_erh")
-            Else
+            If Not IsColumnNull("PorcContribSocialFGTS_erh") Then
                 o.PorcContribSocialFGTS_erh = PorcContribSocialFGTS_erh
             End If
         End If

@@ -1452,9 +1452,7 @@ cmd)
             objInfo.Empresa_epr = Me.Empresa_epr
             objInfo.CodPes_epr = Me.CodPes_epr
             ' A null CodCargo_epr is not copied, so objInfo.CodCargo_epr keeps its default value.
-            If Me.IsColumnNull(ColumnNames.CodCargo_epr) Then
-                Me.SetColumnNull(ColumnNames.CodCargo_epr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodCargo_epr) Then
                 objInfo.CodCargo_epr = Me.CodCargo_epr
             End If
             objInfo.ImprimeAssinatura_epr = Me.ImprimeAssinatura_epr

@@ -2982,14 +2982,10 @@ Public MustInherit Class _EmpRhEncObra
 			objEmpRhEncObraInfo.ObraProcLot_Enc = Me.ObraProcLot_Enc
 			' A NULL column leaves the matching info property unassigned, so it keeps the info's
 			' default. The same rule applies to every nullable column below.
-			If Me.IsColumnNull("EmpMesFech_Enc") Then
-				Me.SetColumnNull("EmpMesFech_Enc")
-			Else
+			If Not Me.IsColumnNull("EmpMesFech_Enc") Then
 				objEmpRhEncObraInfo.EmpMesFech_Enc = Me.EmpMesFech_Enc
 			End If
-			If Me.IsColumnNull("DataFolhaMesFech_Enc") Then
-				Me.SetColumnNull("DataFolhaMesFech_Enc")
-			Else
+			If Not Me.IsColumnNull("DataFolhaMesFech_Enc") Then
 				objEmpRhEncObraInfo.DataFolhaMesFech_Enc = Me.DataFolhaMesFech_Enc
 			End If
 			objEmpRhEncObraInfo.TipoEnc_Enc = Me.TipoEnc_Enc
@@ -2997,40 +2993,26 @@ Public MustInherit Class _EmpRhEncObra
 			objEmpRhEncObraInfo.TipoObra_Enc = Me.TipoObra_Enc
 			objEmpRhEncObraInfo.ValorTotal_Enc = Me.ValorTotal_Enc
 			objEmpRhEncObraInfo.ValorAPagar_Enc = Me.ValorAPagar_Enc
-			If Me.IsColumnNull("NumProc_Enc") Then
-				Me.SetColumnNull("NumProc_Enc")
-			Else
+			If Not Me.IsColumnNull("NumProc_Enc") Then
 				objEmpRhEncObraInfo.NumProc_Enc = Me.NumProc_Enc
 			End If
-			If Me.IsColumnNull("DataCad_Enc") Then
-				Me.SetColumnNull("DataCad_Enc")
-			Else
+			If Not Me.IsColumnNull("DataCad_Enc") Then
 				objEmpRhEncObraInfo.DataCad_Enc = Me.DataCad_Enc
 			End If
-			If Me.IsColumnNull("UsrCad_Enc") Then
-				Me.SetColumnNull("UsrCad_Enc")
-			Else
+			If Not Me.IsColumnNull("UsrCad_Enc") Then
 				objEmpRhEncObraInfo.UsrCad_Enc = Me.UsrCad_Enc
 			End If
 			objEmpRhEncObraInfo.Excluido_Enc = Me.Excluido_Enc
-			If Me.IsColumnNull("DataExclusao_Enc") Then
-				Me.SetColumnNull("DataExclusao_Enc")
-			Else
+			If Not Me.IsColumnNull("DataExclusao_Enc") Then
 				objEmpRhEncObraInfo.DataExclusao_Enc = Me.DataExclusao_Enc
 			End If
-			If Me.IsColumnNull("UsrExclusao_Enc") Then
-				Me.SetColumnNull("UsrExclusao_Enc")
-			Else
+			If Not Me.IsColumnNull("UsrExclusao_Enc") Then
 				objEmpRhEncObraInfo.UsrExclusao_Enc = Me.UsrExclusao_Enc
 			End If
-			If Me.IsColumnNull("EmpPagadora_Enc") Then
-				Me.SetColumnNull("EmpPagadora_Enc")
-			Else
+			If Not Me.IsColumnNull("EmpPagadora_Enc") Then
 				objEmpRhEncObraInfo.EmpPagadora_Enc = Me.EmpPagadora_Enc
 			End If
-			If Me.IsColumnNull("ObraPagadora_Enc") Then
-				Me.SetColumnNull("ObraPagadora_Enc")
-			Else
+			If Not Me.IsColumnNull("ObraPagadora_Enc") Then
 				objEmpRhEncObraInfo.ObraPagadora_Enc = Me.ObraPagadora_Enc
 			End If
 			objEmpRhEncObraInfo.Ident_Enc = Me.Ident_Enc

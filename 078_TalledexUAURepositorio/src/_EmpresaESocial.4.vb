@@ -388,31 +388,22 @@ Partial Public MustInherit Class _EmpresaESocial
 
         If Not (Me.DefaultView.EOF Or Me.DefaultView.BOF) Then
             objEmpresaESocialInfo.Empresa_empes = Empresa_empes
-            ' For a NULL column the info field is left unset, so it keeps its default.
-            ' SetColumnNull only marks the already-null column again on the current row. These
+            ' For a NULL column the info field is left unset, so it keeps its default. These
             ' names are plain strings and must match the column names exactly; AddNew uses
             ' ColumnNames instead.
-            If (MyBase.IsColumnNull("CodSoftwareHouse_empes")) Then
-                MyBase.SetColumnNull("CodSoftwareHouse_empes")
-            Else
+            If Not MyBase.IsColumnNull("CodSoftwareHouse_empes") Then
                 objEmpresaESocialInfo.CodSoftwareHouse_empes = CodSoftwareHouse_empes
 
             End If
-            If (MyBase.IsColumnNull("CodClasTributaria_empes")) Then
-                MyBase.SetColumnNull("CodClasTributaria_empes")
-            Else
+            If Not MyBase.IsColumnNull("CodClasTributaria_empes") Then
                 objEmpresaESocialInfo.CodClasTributaria_empes = CodClasTributaria_empes
 
             End If
-            If (MyBase.IsColumnNull("TipoClasTributaria_empes")) Then
-                MyBase.SetColumnNull("TipoClasTributaria_empes")
-            Else
+            If Not MyBase.IsColumnNull("TipoClasTributaria_empes") Then
                 objEmpresaESocialInfo.TipoClasTributaria_empes = TipoClasTributaria_empes
 
             End If
-            If (MyBase.IsColumnNull("IndCooperativa_empes")) Then
-                MyBase.SetColumnNull("IndCooperativa_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndCooperativa_empes") Then
                 objEmpresaESocialInfo.IndCooperativa_empes = IndCooperativa_empes
 
             End If
@@ -422,51 +413,35 @@ Partial Public MustInherit Class _EmpresaESocial
 
             objEmpresaESocialInfo.IndDadosIsencao_empes = IndDadosIsencao_empes
 
-            If (MyBase.IsColumnNull("SiglaMinisterio_empes")) Then
-                MyBase.SetColumnNull("SiglaMinisterio_empes")
-            Else
+            If Not MyBase.IsColumnNull("SiglaMinisterio_empes") Then
                 objEmpresaESocialInfo.SiglaMinisterio_empes = SiglaMinisterio_empes
 
             End If
-            If (MyBase.IsColumnNull("NumCertificado_empes")) Then
-                MyBase.SetColumnNull("NumCertificado_empes")
-            Else
+            If Not MyBase.IsColumnNull("NumCertificado_empes") Then
                 objEmpresaESocialInfo.NumCertificado_empes = NumCertificado_empes
 
             End If
-            If (MyBase.IsColumnNull("DataEmissaoCert_empes")) Then
-                MyBase.SetColumnNull("DataEmissaoCert_empes")
-            Else
+            If Not MyBase.IsColumnNull("DataEmissaoCert_empes") Then
                 objEmpresaESocialInfo.DataEmissaoCert_empes = DataEmissaoCert_empes
 
             End If
-            If (MyBase.IsColumnNull("DataVenctoCert_empes")) Then
-                MyBase.SetColumnNull("DataVenctoCert_empes")
-            Else
+            If Not MyBase.IsColumnNull("DataVenctoCert_empes") Then
                 objEmpresaESocialInfo.DataVenctoCert_empes = DataVenctoCert_empes
 
             End If
-            If (MyBase.IsColumnNull("NumProtRenovacao_empes")) Then
-                MyBase.SetColumnNull("NumProtRenovacao_empes")
-            Else
+            If Not MyBase.IsColumnNull("NumProtRenovacao_empes") Then
                 objEmpresaESocialInfo.NumProtRenovacao_empes = NumProtRenovacao_empes
 
             End If
-            If (MyBase.IsColumnNull("DataProtRenovacao_empes")) Then
-                MyBase.SetColumnNull("DataProtRenovacao_empes")
-            Else
+            If Not MyBase.IsColumnNull("DataProtRenovacao_empes") Then
                 objEmpresaESocialInfo.DataProtRenovacao_empes = DataProtRenovacao_empes
 
             End If
-            If (MyBase.IsColumnNull("DataDOU_empes")) Then
-                MyBase.SetColumnNull("DataDOU_empes")
-            Else
+            If Not MyBase.IsColumnNull("DataDOU_empes") Then
                 objEmpresaESocialInfo.DataDOU_empes = DataDOU_empes
 
             End If
-            If (MyBase.IsColumnNull("NumPagDOU_empes")) Then
-                MyBase.SetColumnNull("NumPagDOU_empes")
-            Else
+            If Not MyBase.IsColumnNull("NumPagDOU_empes") Then
                 objEmpresaESocialInfo.NumPagDOU_empes = NumPagDOU_empes
 
             End If
@@ -484,155 +459,105 @@ Partial Public MustInherit Class _EmpresaESocial
 
             objEmpresaESocialInfo.UsrAlt_empes = UsrAlt_empes
 
-            If (MyBase.IsColumnNull("IndAcordoIsencaoMulta_empes")) Then
-                MyBase.SetColumnNull("IndAcordoIsencaoMulta_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndAcordoIsencaoMulta_empes") Then
                 objEmpresaESocialInfo.IndAcordoIsencaoMulta_empes = IndAcordoIsencaoMulta_empes
 
             End If
             objEmpresaESocialInfo.InfoComplementares_empes = InfoComplementares_empes
 
-            If (MyBase.IsColumnNull("IndSocioOstensivo_empes")) Then
-                MyBase.SetColumnNull("IndSocioOstensivo_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndSocioOstensivo_empes") Then
                 objEmpresaESocialInfo.IndSocioOstensivo_empes = IndSocioOstensivo_empes
 
             End If
-            If (MyBase.IsColumnNull("IndSituacaoEspecial_empes")) Then
-                MyBase.SetColumnNull("IndSituacaoEspecial_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndSituacaoEspecial_empes") Then
                 objEmpresaESocialInfo.IndSituacaoEspecial_empes = IndSituacaoEspecial_empes
 
             End If
-            If (MyBase.IsColumnNull("IndSitucaoPesFis_empes")) Then
-                MyBase.SetColumnNull("IndSitucaoPesFis_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndSitucaoPesFis_empes") Then
                 objEmpresaESocialInfo.IndSitucaoPesFis_empes = IndSitucaoPesFis_empes
 
             End If
-            If (MyBase.IsColumnNull("ProcMenorAprendiz_empes")) Then
-                MyBase.SetColumnNull("ProcMenorAprendiz_empes")
-            Else
+            If Not MyBase.IsColumnNull("ProcMenorAprendiz_empes") Then
                 objEmpresaESocialInfo.ProcMenorAprendiz_empes = ProcMenorAprendiz_empes
 
             End If
-            If (MyBase.IsColumnNull("ProcJudTerceiro_empes")) Then
-                MyBase.SetColumnNull("ProcJudTerceiro_empes")
-            Else
+            If Not MyBase.IsColumnNull("ProcJudTerceiro_empes") Then
                 objEmpresaESocialInfo.ProcJudTerceiro_empes = ProcJudTerceiro_empes
 
             End If
-            If (MyBase.IsColumnNull("RegistroPonto_empes")) Then
-                MyBase.SetColumnNull("RegistroPonto_empes")
-            Else
+            If Not MyBase.IsColumnNull("RegistroPonto_empes") Then
                 objEmpresaESocialInfo.RegistroPonto_empes = RegistroPonto_empes
 
             End If
-            If (MyBase.IsColumnNull("IndContratoAprendiz_empes")) Then
-                MyBase.SetColumnNull("IndContratoAprendiz_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndContratoAprendiz_empes") Then
                 objEmpresaESocialInfo.IndContratoAprendiz_empes = IndContratoAprendiz_empes
 
             End If
-            If (MyBase.IsColumnNull("IndEntidadeEducativa_empes")) Then
-                MyBase.SetColumnNull("IndEntidadeEducativa_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndEntidadeEducativa_empes") Then
                 objEmpresaESocialInfo.IndEntidadeEducativa_empes = IndEntidadeEducativa_empes
 
             End If
-            If (MyBase.IsColumnNull("IndContDeficiencia_empes")) Then
-                MyBase.SetColumnNull("IndContDeficiencia_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndContDeficiencia_empes") Then
                 objEmpresaESocialInfo.IndContDeficiencia_empes = IndContDeficiencia_empes
 
             End If
-            If (MyBase.IsColumnNull("IndTrabalhoTemporario_empes")) Then
-                MyBase.SetColumnNull("IndTrabalhoTemporario_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndTrabalhoTemporario_empes") Then
                 objEmpresaESocialInfo.IndTrabalhoTemporario_empes = IndTrabalhoTemporario_empes
 
             End If
-            If (MyBase.IsColumnNull("NumRegTrabalhoTemporario_empes")) Then
-                MyBase.SetColumnNull("NumRegTrabalhoTemporario_empes")
-            Else
+            If Not MyBase.IsColumnNull("NumRegTrabalhoTemporario_empes") Then
                 objEmpresaESocialInfo.NumRegTrabalhoTemporario_empes = NumRegTrabalhoTemporario_empes
 
             End If
-            If (MyBase.IsColumnNull("NumProcDeficiencia_empes")) Then
-                MyBase.SetColumnNull("NumProcDeficiencia_empes")
-            Else
+            If Not MyBase.IsColumnNull("NumProcDeficiencia_empes") Then
                 objEmpresaESocialInfo.NumProcDeficiencia_empes = NumProcDeficiencia_empes
 
             End If
-            If (MyBase.IsColumnNull("IndContrSubstituida_empes")) Then
-                MyBase.SetColumnNull("IndContrSubstituida_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndContrSubstituida_empes") Then
                 objEmpresaESocialInfo.IndContrSubstituida_empes = IndContrSubstituida_empes
 
             End If
-            If (MyBase.IsColumnNull("IndDesFolha_empes")) Then
-                MyBase.SetColumnNull("IndDesFolha_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndDesFolha_empes") Then
                 objEmpresaESocialInfo.IndDesFolha_empes = IndDesFolha_empes
 
             End If
-            If (MyBase.IsColumnNull("DtInicioF1_empes")) Then
-                MyBase.SetColumnNull("DtInicioF1_empes")
-            Else
+            If Not MyBase.IsColumnNull("DtInicioF1_empes") Then
                 objEmpresaESocialInfo.DtInicioF1_empes = DtInicioF1_empes
 
             End If
-            If (MyBase.IsColumnNull("TipoAmbF1_empes")) Then
-                MyBase.SetColumnNull("TipoAmbF1_empes")
-            Else
+            If Not MyBase.IsColumnNull("TipoAmbF1_empes") Then
                 objEmpresaESocialInfo.TipoAmbF1_empes = TipoAmbF1_empes
 
             End If
-            If (MyBase.IsColumnNull("DtInicioF2_empes")) Then
-                MyBase.SetColumnNull("DtInicioF2_empes")
-            Else
+            If Not MyBase.IsColumnNull("DtInicioF2_empes") Then
                 objEmpresaESocialInfo.DtInicioF2_empes = DtInicioF2_empes
 
             End If
-            If (MyBase.IsColumnNull("TipoAmbF2_empes")) Then
-                MyBase.SetColumnNull("TipoAmbF2_empes")
-            Else
+            If Not MyBase.IsColumnNull("TipoAmbF2_empes") Then
                 objEmpresaESocialInfo.TipoAmbF2_empes = TipoAmbF2_empes
 
             End If
-            If (MyBase.IsColumnNull("DtInicioF3_empes")) Then
-                MyBase.SetColumnNull("DtInicioF3_empes")
-            Else
+            If Not MyBase.IsColumnNull("DtInicioF3_empes") Then
                 objEmpresaESocialInfo.DtInicioF3_empes = DtInicioF3_empes
 
             End If
-            If (MyBase.IsColumnNull("TipoAmbF3_empes")) Then
-                MyBase.SetColumnNull("TipoAmbF3_empes")
-            Else
+            If Not MyBase.IsColumnNull("TipoAmbF3_empes") Then
                 objEmpresaESocialInfo.TipoAmbF3_empes = TipoAmbF3_empes
 
             End If
-            If (MyBase.IsColumnNull("DtInicioF4_empes")) Then
-                MyBase.SetColumnNull("DtInicioF4_empes")
-            Else
+            If Not MyBase.IsColumnNull("DtInicioF4_empes") Then
                 objEmpresaESocialInfo.DtInicioF4_empes = DtInicioF4_empes
 
             End If
-            If (MyBase.IsColumnNull("TipoAmbF4_empes")) Then
-                MyBase.SetColumnNull("TipoAmbF4_empes")
-            Else
+            If Not MyBase.IsColumnNull("TipoAmbF4_empes") Then
                 objEmpresaESocialInfo.TipoAmbF4_empes = TipoAmbF4_empes
 
             End If
-            If (MyBase.IsColumnNull("DtSEFIPAlocacao_empes")) Then
-                MyBase.SetColumnNull("DtSEFIPAlocacao_empes")
-            Else
+            If Not MyBase.IsColumnNull("DtSEFIPAlocacao_empes") Then
                 objEmpresaESocialInfo.DtSEFIPAlocacao_empes = DtSEFIPAlocacao_empes
 
             End If
-            If (MyBase.IsColumnNull("IndOptRegEletron_empes")) Then
-                MyBase.SetColumnNull("IndOptRegEletron_empes")
-            Else
+            If Not MyBase.IsColumnNull("IndOptRegEletron_empes") Then
                 objEmpresaESocialInfo.IndOptRegEletron_empes = IndOptRegEletron_empes
 
             End If

@@ -312,56 +312,41 @@ Partial Public MustInherit Class _Empresas
             ' goes through the null test below.
             objEmpresasInfo.Codigo_emp = Codigo_emp
 
-            ' A null column is set to null again on the row, and the info property is left as
-            ' the new EmpresasInfo holds it. A caller cannot tell a null column from one
-            ' holding that initial value by reading the info object alone.
-            If (IsColumnNull("Desc_emp")) Then
-                ' Column names here are string literals, not the EmpresasColumnNames
-                ' properties. Renaming a column means changing these literals as well as that
-                ' class.
-                Me.SetColumnNull("Desc_emp")
-            Else
+            ' For a null column the info property is left as the new EmpresasInfo holds it. A
+            ' caller cannot tell a null column from one holding that initial value by reading
+            ' the info object alone.
+            ' Column names here are string literals, not the EmpresasColumnNames properties.
+            ' Renaming a column means changing these literals as well as that class.
+            If Not IsColumnNull("Desc_emp") Then
                 objEmpresasInfo.Desc_emp = Desc_emp
             End If
 
             objEmpresasInfo.CGC_emp = CGC_emp
             objEmpresasInfo.IE_emp = IE_emp
 
-            If (IsColumnNull("Endereco_emp")) Then
-                Me.SetColumnNull("Endereco_emp")
-            Else
+            If Not IsColumnNull("Endereco_emp") Then
                 objEmpresasInfo.Endereco_emp = Endereco_emp
             End If
 
-            If (IsColumnNull("Setor_emp")) Then
-                Me.SetColumnNull("Setor_emp")
-            Else
+            If Not IsColumnNull("Setor_emp") Then
                 objEmpresasInfo.Setor_emp = Setor_emp
             End If
 
-            If (IsColumnNull("Cidade_emp")) Then
-                Me.SetColumnNull("Cidade_emp")
-            Else
+            If Not IsColumnNull("Cidade_emp") Then
                 objEmpresasInfo.Cidade_emp = Cidade_emp
             End If
 
-            If (IsColumnNull("UF_emp")) Then
-                Me.SetColumnNull("UF_emp")
-            Else
+            If Not IsColumnNull("UF_emp") Then
                 objEmpresasInfo.UF_emp = UF_emp
             End If
 
             objEmpresasInfo.CEP_emp = CEP_emp
 
-            If (IsColumnNull("Fone_emp")) Then
-                Me.SetColumnNull("Fone_emp")
-            Else
+            If Not IsColumnNull("Fone_emp") Then
                 objEmpresasInfo.Fone_emp = Fone_emp
             End If
 
-            If (IsColumnNull("Fax_emp")) Then
-                Me.SetColumnNull("Fax_emp")
-            Else
+            If Not IsColumnNull("Fax_emp") Then
                 objEmpresasInfo.Fax_emp = Fax_emp
             End If
 
@@ -369,137 +354,93 @@ Partial Public MustInherit Class _Empresas
             objEmpresasInfo.IpiIsenta_emp = IpiIsenta_emp
             objEmpresasInfo.AtInat_emp = AtInat_emp
 
-            If (IsColumnNull("CodEmPresaNet_emp")) Then
-                Me.SetColumnNull("CodEmPresaNet_emp")
-            Else
+            If Not IsColumnNull("CodEmPresaNet_emp") Then
                 objEmpresasInfo.CodEmPresaNet_emp = CodEmPresaNet_emp
             End If
 
-            If (IsColumnNull("Anexos_Emp")) Then
-                Me.SetColumnNull("Anexos_Emp")
-            Else
+            If Not IsColumnNull("Anexos_Emp") Then
                 objEmpresasInfo.Anexos_Emp = Anexos_Emp
             End If
 
-            If (IsColumnNull("InscrMunic_emp")) Then
-                Me.SetColumnNull("InscrMunic_emp")
-            Else
+            If Not IsColumnNull("InscrMunic_emp") Then
                 objEmpresasInfo.InscrMunic_emp = InscrMunic_emp
             End If
 
-            If (IsColumnNull("EmpresaFolha_emp")) Then
-                Me.SetColumnNull("EmpresaFolha_emp")
-            Else
+            If Not IsColumnNull("EmpresaFolha_emp") Then
                 objEmpresasInfo.EmpresaFolha_emp = EmpresaFolha_emp
             End If
 
-            If (IsColumnNull("NumCid_emp")) Then
-                Me.SetColumnNull("NumCid_emp")
-            Else
+            If Not IsColumnNull("NumCid_emp") Then
                 objEmpresasInfo.NumCid_emp = NumCid_emp
             End If
 
-            If (IsColumnNull("Email_emp")) Then
-                Me.SetColumnNull("Email_emp")
-            Else
+            If Not IsColumnNull("Email_emp") Then
                 objEmpresasInfo.Email_emp = Email_emp
             End If
 
             objEmpresasInfo.TipoInsc_emp = TipoInsc_emp
 
-            If (IsColumnNull("NumEnd_emp")) Then
-                Me.SetColumnNull("NumEnd_emp")
-            Else
+            If Not IsColumnNull("NumEnd_emp") Then
                 objEmpresasInfo.NumEnd_emp = NumEnd_emp
             End If
 
-            If (IsColumnNull("OptSimples_emp")) Then
-                Me.SetColumnNull("OptSimples_emp")
-            Else
+            If Not IsColumnNull("OptSimples_emp") Then
                 objEmpresasInfo.OptSimples_emp = OptSimples_emp
             End If
 
-            If (IsColumnNull("QtdeSocio_Emp")) Then
-                Me.SetColumnNull("QtdeSocio_Emp")
-            Else
+            If Not IsColumnNull("QtdeSocio_Emp") Then
                 objEmpresasInfo.QtdeSocio_Emp = QtdeSocio_Emp
             End If
 
-            If (IsColumnNull("DDDFone_Emp")) Then
-                Me.SetColumnNull("DDDFone_Emp")
-            Else
+            If Not IsColumnNull("DDDFone_Emp") Then
                 objEmpresasInfo.DDDFone_Emp = DDDFone_Emp
             End If
 
-            If (IsColumnNull("DDDFax_Emp")) Then
-                Me.SetColumnNull("DDDFax_Emp")
-            Else
+            If Not IsColumnNull("DDDFax_Emp") Then
                 objEmpresasInfo.DDDFax_Emp = DDDFax_Emp
             End If
 
-            If (IsColumnNull("IncetivadorCultural_emp")) Then
-                Me.SetColumnNull("IncetivadorCultural_emp")
-            Else
+            If Not IsColumnNull("IncetivadorCultural_emp") Then
                 objEmpresasInfo.IncetivadorCultural_emp = IncetivadorCultural_emp
             End If
 
-            If (IsColumnNull("CodIdxCorrPat_Emp")) Then
-                Me.SetColumnNull("CodIdxCorrPat_Emp")
-            Else
+            If Not IsColumnNull("CodIdxCorrPat_Emp") Then
                 objEmpresasInfo.CodIdxCorrPat_Emp = CodIdxCorrPat_Emp
             End If
 
-            If (IsColumnNull("CodIdxIndPat_Emp")) Then
-                Me.SetColumnNull("CodIdxIndPat_Emp")
-            Else
+            If Not IsColumnNull("CodIdxIndPat_Emp") Then
                 objEmpresasInfo.CodIdxIndPat_Emp = CodIdxIndPat_Emp
             End If
 
-            If (IsColumnNull("DataSimples_emp")) Then
-                Me.SetColumnNull("DataSimples_emp")
-            Else
+            If Not IsColumnNull("DataSimples_emp") Then
                 objEmpresasInfo.DataSimples_emp = DataSimples_emp
             End If
 
-            If (IsColumnNull("InsNIRE_emp")) Then
-                Me.SetColumnNull("InsNIRE_emp")
-            Else
+            If Not IsColumnNull("InsNIRE_emp") Then
                 objEmpresasInfo.InsNIRE_emp = InsNIRE_emp
             End If
 
-            If (IsColumnNull("InsSuframa_emp")) Then
-                Me.SetColumnNull("InsSuframa_emp")
-            Else
+            If Not IsColumnNull("InsSuframa_emp") Then
                 objEmpresasInfo.InsSuframa_emp = InsSuframa_emp
             End If
 
-            If (IsColumnNull("NumBrr_emp")) Then
-                Me.SetColumnNull("NumBrr_emp")
-            Else
+            If Not IsColumnNull("NumBrr_emp") Then
                 objEmpresasInfo.NumBrr_emp = NumBrr_emp
             End If
 
-            If (IsColumnNull("NumLogr_emp")) Then
-                Me.SetColumnNull("NumLogr_emp")
-            Else
+            If Not IsColumnNull("NumLogr_emp") Then
                 objEmpresasInfo.NumLogr_emp = NumLogr_emp
             End If
 
-            If (IsColumnNull("CodPesEmpresa_emp")) Then
-                Me.SetColumnNull("CodPesEmpresa_emp")
-            Else
+            If Not IsColumnNull("CodPesEmpresa_emp") Then
                 objEmpresasInfo.CodPesEmpresa_emp = CodPesEmpresa_emp
             End If
 
-            If (IsColumnNull("CodGrupo_emp")) Then
-                Me.SetColumnNull("CodGrupo_emp")
-            Else
+            If Not IsColumnNull("CodGrupo_emp") Then
                 objEmpresasInfo.CodGrupo_emp = CodGrupo_emp
             End If
 
-            If (IsColumnNull("NomeFantasia_emp")) Then
-                Me.SetColumnNull("NomeFantasia_emp")
-            Else
+            If Not IsColumnNull("NomeFantasia_emp") Then
                 objEmpresasInfo.NomeFantasia_emp = NomeFantasia_emp
             End If
 

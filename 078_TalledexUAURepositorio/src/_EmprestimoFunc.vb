@@ -2930,43 +2930,29 @@ Public MustInherit Class _EmprestimoFunc
 			objEmprestimoFuncInfo.UsrCad_timo = Me.UsrCad_timo
 			' When a nullable column is NULL, the matching Info field is not assigned and
 			' keeps its initial state.
-			If MyBase.IsColumnNull(ColumnNames.Anexos_timo) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_timo) Then
 				objEmprestimoFuncInfo.Anexos_timo = Me.Anexos_timo
 			End If
-			If MyBase.IsColumnNull(ColumnNames.EmpresaProc_timo) Then
-				MyBase.SetColumnNull(ColumnNames.EmpresaProc_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.EmpresaProc_timo) Then
 				objEmprestimoFuncInfo.EmpresaProc_timo = Me.EmpresaProc_timo
 			End If
-			If MyBase.IsColumnNull(ColumnNames.NumProc_timo) Then
-				MyBase.SetColumnNull(ColumnNames.NumProc_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumProc_timo) Then
 				objEmprestimoFuncInfo.NumProc_timo = Me.NumProc_timo
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ObraProc_timo) Then
-				MyBase.SetColumnNull(ColumnNames.ObraProc_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObraProc_timo) Then
 				objEmprestimoFuncInfo.ObraProc_timo = Me.ObraProc_timo
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CodProvDescAcresc_timo) Then
-				MyBase.SetColumnNull(ColumnNames.CodProvDescAcresc_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodProvDescAcresc_timo) Then
 				objEmprestimoFuncInfo.CodProvDescAcresc_timo = Me.CodProvDescAcresc_timo
 			End If
 			' Tipo_timo and DataInicioParc_timo are copied without a null check, the same as
 			' in AddNew.
 			objEmprestimoFuncInfo.Tipo_timo = Me.Tipo_timo
 			objEmprestimoFuncInfo.DataInicioParc_timo = Me.DataInicioParc_timo
-			If MyBase.IsColumnNull(ColumnNames.InstitFinanceira_timo) Then
-				MyBase.SetColumnNull(ColumnNames.InstitFinanceira_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.InstitFinanceira_timo) Then
 				objEmprestimoFuncInfo.InstitFinanceira_timo = Me.InstitFinanceira_timo
 			End If
-			If MyBase.IsColumnNull(ColumnNames.NumContrato_timo) Then
-				MyBase.SetColumnNull(ColumnNames.NumContrato_timo)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumContrato_timo) Then
 				objEmprestimoFuncInfo.NumContrato_timo = Me.NumContrato_timo
 			End If
 		End If

@@ -4091,108 +4091,68 @@ Public MustInherit Class _EntSaiEmpAplic
 			obj.Conta_es = Me.Conta_es
 			obj.Num_es = Me.Num_es
 			obj.EntSai_es = Me.EntSai_es
-			If Me.IsColumnNull(ColumnNames.Obra_es) Then
-				SetColumnNull(ColumnNames.Obra_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Obra_es) Then
 				obj.Obra_es = Me.Obra_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Data_es) Then
-				SetColumnNull(ColumnNames.Data_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Data_es) Then
 				obj.Data_es = Me.Data_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Usuario_es) Then
-				SetColumnNull(ColumnNames.Usuario_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Usuario_es) Then
 				obj.Usuario_es = Me.Usuario_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Valor_es) Then
-				SetColumnNull(ColumnNames.Valor_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Valor_es) Then
 				obj.Valor_es = Me.Valor_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Natureza_es) Then
-				SetColumnNull(ColumnNames.Natureza_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Natureza_es) Then
 				obj.Natureza_es = Me.Natureza_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Cap_es) Then
-				SetColumnNull(ColumnNames.Cap_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Cap_es) Then
 				obj.Cap_es = Me.Cap_es
 			End If
-			If Me.IsColumnNull(ColumnNames.MesPL_es) Then
-				SetColumnNull(ColumnNames.MesPL_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.MesPL_es) Then
 				obj.MesPL_es = Me.MesPL_es
 			End If
-			If Me.IsColumnNull(ColumnNames.NumDoc_es) Then
-				SetColumnNull(ColumnNames.NumDoc_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumDoc_es) Then
 				obj.NumDoc_es = Me.NumDoc_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Emissao_es) Then
-				SetColumnNull(ColumnNames.Emissao_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Emissao_es) Then
 				obj.Emissao_es = Me.Emissao_es
 			End If
-			If Me.IsColumnNull(ColumnNames.HistLanc_es) Then
-				SetColumnNull(ColumnNames.HistLanc_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.HistLanc_es) Then
 				obj.HistLanc_es = Me.HistLanc_es
 			End If
-			If Me.IsColumnNull(ColumnNames.CategMovFin_es) Then
-				SetColumnNull(ColumnNames.CategMovFin_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CategMovFin_es) Then
 				obj.CategMovFin_es = Me.CategMovFin_es
 			End If
-			If Me.IsColumnNull(ColumnNames.NumAplic_es) Then
-				SetColumnNull(ColumnNames.NumAplic_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumAplic_es) Then
 				obj.NumAplic_es = Me.NumAplic_es
 			End If
-			If Me.IsColumnNull(ColumnNames.StatusAplic_es) Then
-				SetColumnNull(ColumnNames.StatusAplic_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.StatusAplic_es) Then
 				obj.StatusAplic_es = Me.StatusAplic_es
 			End If
-			If Me.IsColumnNull(ColumnNames.NumSeq_es) Then
-				SetColumnNull(ColumnNames.NumSeq_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumSeq_es) Then
 				obj.NumSeq_es = Me.NumSeq_es
 			End If
-			If Me.IsColumnNull(ColumnNames.Anexos_es) Then
-				SetColumnNull(ColumnNames.Anexos_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_es) Then
 				obj.Anexos_es = Me.Anexos_es
 			End If
 			obj.DataCad_es = Me.DataCad_es
 			obj.LancManual_es = Me.LancManual_es
 			obj.PossuiLink_es = Me.PossuiLink_es
-			If Me.IsColumnNull(ColumnNames.DataExtratoAud_es) Then
-				SetColumnNull(ColumnNames.DataExtratoAud_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataExtratoAud_es) Then
 				obj.DataExtratoAud_es = Me.DataExtratoAud_es
 			End If
 			obj.TipoControle_es = Me.TipoControle_es
-			If Me.IsColumnNull(ColumnNames.ClienteVenda_es) Then
-				SetColumnNull(ColumnNames.ClienteVenda_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ClienteVenda_es) Then
 				obj.ClienteVenda_es = Me.ClienteVenda_es
 			End If
-			If Me.IsColumnNull(ColumnNames.NumDev_es) Then
-				SetColumnNull(ColumnNames.NumDev_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumDev_es) Then
 				obj.NumDev_es = Me.NumDev_es
 			End If
-			If Me.IsColumnNull(ColumnNames.ObraFisc_es) Then
-				SetColumnNull(ColumnNames.ObraFisc_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ObraFisc_es) Then
 				obj.ObraFisc_es = Me.ObraFisc_es
 			End If
-			If Me.IsColumnNull(ColumnNames.NumApi_es) Then
-				SetColumnNull(ColumnNames.NumApi_es)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumApi_es) Then
 				obj.NumApi_es = Me.NumApi_es
 			End If
 		End If

@@ -729,14 +729,10 @@ Public MustInherit Class _EntSaiEmpAplicLink
                     objEntSaiEmpAplicLinkInfo.Conta_esl = Me.Conta_esl
                     objEntSaiEmpAplicLinkInfo.Num_esl = Me.Num_esl
                     objEntSaiEmpAplicLinkInfo.EntSai_esl = Me.EntSai_esl
-                If Me.IsColumnNull(ColumnNames.UsrCad_esl) Then
-                    MyBase.SetColumnNull(ColumnNames.UsrCad_esl)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.UsrCad_esl) Then
                     objEntSaiEmpAplicLinkInfo.UsrCad_esl = Me.UsrCad_esl
                 End If
-                If Me.IsColumnNull(ColumnNames.DataCad_esl) Then
-                    MyBase.SetColumnNull(ColumnNames.DataCad_esl)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.DataCad_esl) Then
                     objEntSaiEmpAplicLinkInfo.DataCad_esl = Me.DataCad_esl
                 End If
             End If

@@ -1270,15 +1270,11 @@ Dim objEntidadeEducativa as New EntidadeEducativa
           
                           ' A null Anexos_educ or NumEst_educ leaves the matching info field
                           ' unset.
-                          If(Me.IsColumnNull("Anexos_educ")) Then
-                              Me.SetColumnNull("Anexos_educ")
-                          Else
+                          If Not Me.IsColumnNull("Anexos_educ") Then
                               objEntidadeEducativaInfo.Anexos_educ = Me.Anexos_educ
                           End If               
                           
-                          If(Me.IsColumnNull("NumEst_educ")) Then
-                              Me.SetColumnNull("NumEst_educ")
-                          Else
+                          If Not Me.IsColumnNull("NumEst_educ") Then
                               objEntidadeEducativaInfo.NumEst_educ = Me.NumEst_educ
                           End If               
                           objEntidadeEducativaInfo.Numero_educ = Me.Numero_educ

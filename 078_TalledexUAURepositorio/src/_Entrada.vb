@@ -2084,15 +2084,11 @@ End Property
 
             ' A null NumOC_ent or NumCot_ent leaves that field of the returned info unassigned
             ' instead of reading the column through the typed getter.
-            If Me.IsColumnNull("NumOC_ent") Then
-                Me.SetColumnNull("NumOC_ent")
-            Else
+            If Not Me.IsColumnNull("NumOC_ent") Then
                 item.NumOC_ent = NumOC_ent
             End If
 
-            If Me.IsColumnNull("NumCot_ent") Then
-                Me.SetColumnNull("NumCot_ent")
-            Else
+            If Not Me.IsColumnNull("NumCot_ent") Then
                 item.NumCot_ent = NumCot_ent
             End If
 

@@ -1577,19 +1577,13 @@ Public MustInherit Class _Entrega
             objInfo.Num_ent = Num_ent
             objInfo.TipoComent_ent = TipoComent_ent()
             ' A NULL column leaves the matching field on objInfo unset.
-            If Me.IsColumnNull(ColumnNames.DataEntrega_ent) Then
-                Me.SetColumnNull(ColumnNames.DataEntrega_ent)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataEntrega_ent) Then
                 objInfo.DataEntrega_ent = DataEntrega_ent
             End If
-            If Me.IsColumnNull(ColumnNames.UsrCad_ent) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_ent)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_ent) Then
                 objInfo.UsrCad_ent = UsrCad_ent
             End If
-            If Me.IsColumnNull(ColumnNames.DataCad_ent) Then
-                Me.SetColumnNull(ColumnNames.DataCad_ent)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCad_ent) Then
                 objInfo.DataCad_ent = DataCad_ent
             End If
         End If

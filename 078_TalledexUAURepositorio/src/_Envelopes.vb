@@ -1881,22 +1881,16 @@ Public MustInherit Class _Envelopes
             objEnvelopesInfo.NumInt_env = Me.NumInt_env
             objEnvelopesInfo.NumExterno_env = Me.NumExterno_env
             ' NULL optional columns are not copied, so the info keeps its own default for them.
-            If Me.IsColumnNull("ParametrosExterno_env") Then
-                MyBase.SetColumnNull("ParametrosExterno_env")
-            Else
+            If Not Me.IsColumnNull("ParametrosExterno_env") Then
                 objEnvelopesInfo.ParametrosExterno_env = Me.ParametrosExterno_env
             End If
             objEnvelopesInfo.Descricao_env = Me.Descricao_env
             objEnvelopesInfo.UsrCad_env = Me.UsrCad_env
             objEnvelopesInfo.DataCad_env = Me.DataCad_env
-            If Me.IsColumnNull("UsrAlt_env") Then
-                MyBase.SetColumnNull("UsrAlt_env")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_env") Then
                 objEnvelopesInfo.UsrAlt_env = Me.UsrAlt_env
             End If
-            If Me.IsColumnNull("DataAlt_env") Then
-                MyBase.SetColumnNull("DataAlt_env")
-            Else
+            If Not Me.IsColumnNull("DataAlt_env") Then
                 objEnvelopesInfo.DataAlt_env = Me.DataAlt_env
             End If
             objEnvelopesInfo.Status_env = Me.Status_env

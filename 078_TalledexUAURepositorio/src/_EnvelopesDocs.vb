@@ -1326,9 +1326,7 @@ Public MustInherit Class _EnvelopesDocs
             objEnvelopesDocsInfo.Nome_envd = Nome_envd
             objEnvelopesDocsInfo.Extensao_envd = Extensao_envd
             objEnvelopesDocsInfo.Ordem_envd = Ordem_envd
-            If (IsColumnNull(ColumnNames.ParametroExterno_envd)) Then
-                SetColumnNull(ColumnNames.ParametroExterno_envd)
-            Else
+            If Not IsColumnNull(ColumnNames.ParametroExterno_envd) Then
                 objEnvelopesDocsInfo.ParametroExterno_envd = ParametroExterno_envd
             End If
 

@@ -1207,15 +1207,11 @@ End Class
 			objEnvolvidosTreinamentoInfo.Numero_Treina = Me.Numero_Treina
 			objEnvolvidosTreinamentoInfo.CodigoPes_Treina = Me.CodigoPes_Treina
 			' When a nullable column is NULL, the Info's matching field is left unassigned.
-			If MyBase.IsColumnNull("Obs_treina") Then
-				MyBase.SetColumnNull("Obs_treina")
-			Else
+			If Not MyBase.IsColumnNull("Obs_treina") Then
 				objEnvolvidosTreinamentoInfo.Obs_treina = Me.Obs_treina
 			End If
 			objEnvolvidosTreinamentoInfo.Emp_treina = Me.Emp_treina
-			If MyBase.IsColumnNull("Anexos_Treina") Then
-				MyBase.SetColumnNull("Anexos_Treina")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_Treina") Then
 				objEnvolvidosTreinamentoInfo.Anexos_Treina = Me.Anexos_Treina
 			End If
 		End If

@@ -2640,44 +2640,28 @@ Public MustInherit Class _EpcEpiAmbTrabFunc
         ' When a nullable column is null, the matching info field is not assigned and keeps its
         ' default. For a Boolean that default is False, so a null cannot be told apart from false
         ' in the result.
-        If Me.IsColumnNull("DescEPC_EpiEpcF") Then
-            Me.SetColumnNull("DescEPC_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("DescEPC_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.DescEPC_EpiEpcF = Me.DescEPC_EpiEpcF
         End If
-        If Me.IsColumnNull("EficEpc_EpiEpcF") Then
-            Me.SetColumnNull("EficEpc_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("EficEpc_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.EficEpc_EpiEpcF = Me.EficEpc_EpiEpcF
         End If
-        If Me.IsColumnNull("EficEpi_EpiEpcF") Then
-            Me.SetColumnNull("EficEpi_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("EficEpi_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.EficEpi_EpiEpcF = Me.EficEpi_EpiEpcF
         End If
-        If Me.IsColumnNull("MedProtecao_EpiEpcF") Then
-            Me.SetColumnNull("MedProtecao_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("MedProtecao_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.MedProtecao_EpiEpcF = Me.MedProtecao_EpiEpcF
         End If
-        If Me.IsColumnNull("CondFuncto_EpiEpcF") Then
-            Me.SetColumnNull("CondFuncto_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("CondFuncto_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.CondFuncto_EpiEpcF = Me.CondFuncto_EpiEpcF
         End If
-        If Me.IsColumnNull("PrzValid_EpiEpcF") Then
-            Me.SetColumnNull("PrzValid_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("PrzValid_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.PrzValid_EpiEpcF = Me.PrzValid_EpiEpcF
         End If
-        If Me.IsColumnNull("PeriodicTroca_EpiEpcF") Then
-            Me.SetColumnNull("PeriodicTroca_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("PeriodicTroca_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.PeriodicTroca_EpiEpcF = Me.PeriodicTroca_EpiEpcF
         End If
-        If Me.IsColumnNull("Higienizacao_EpiEpcF") Then
-            Me.SetColumnNull("Higienizacao_EpiEpcF")
-        Else
+        If Not Me.IsColumnNull("Higienizacao_EpiEpcF") Then
             objEpcEpiAmbTrabFuncInfo.Higienizacao_EpiEpcF = Me.Higienizacao_EpiEpcF
         End If
         objEpcEpiAmbTrabFuncInfo.DataAlt_EpiEpcF = Me.DataAlt_EpiEpcF

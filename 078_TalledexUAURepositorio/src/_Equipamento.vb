@@ -792,59 +792,37 @@ Public MustInherit Class _Equipamento
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objEquipamento.NumPat_Equ = Me.NumPat_Equ
             objEquipamento.TipoControle_Equ = Me.TipoControle_Equ
-            If MyBase.IsColumnNull(ColumnNames.DataAlt_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.DataAlt_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataAlt_Equ) Then
                 objEquipamento.DataAlt_Equ = Me.DataAlt_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.UsrAlt_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.UsrAlt_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_Equ) Then
                 objEquipamento.UsrAlt_Equ = Me.UsrAlt_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.Anexo_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.Anexo_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexo_Equ) Then
                 objEquipamento.Anexo_Equ = Me.Anexo_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.AnoFab_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.AnoFab_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.AnoFab_Equ) Then
                 objEquipamento.AnoFab_Equ = Me.AnoFab_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.ModFab_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.ModFab_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ModFab_Equ) Then
                 objEquipamento.ModFab_Equ = Me.ModFab_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.Placa_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.Placa_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Placa_Equ) Then
                 objEquipamento.Placa_Equ = Me.Placa_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumSerieChassi_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.NumSerieChassi_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumSerieChassi_Equ) Then
                 objEquipamento.NumSerieChassi_Equ = Me.NumSerieChassi_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.Renavan_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.Renavan_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Renavan_Equ) Then
                 objEquipamento.Renavan_Equ = Me.Renavan_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodCatEqu_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.CodCatEqu_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodCatEqu_Equ) Then
                 objEquipamento.CodCatEqu_Equ = Me.CodCatEqu_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodCorEqu_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.CodCorEqu_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodCorEqu_Equ) Then
                 objEquipamento.CodCorEqu_Equ = Me.CodCorEqu_Equ
             End If
-            If MyBase.IsColumnNull(ColumnNames.CapacTanque_Equ) Then
-                MyBase.SetColumnNull(ColumnNames.CapacTanque_Equ)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CapacTanque_Equ) Then
                 objEquipamento.CapacTanque_Equ = Me.CapacTanque_Equ
             End If
         End If

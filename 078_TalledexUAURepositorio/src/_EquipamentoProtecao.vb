@@ -1589,29 +1589,21 @@ Public MustInherit Class _EquipamentoProtecao
 
             ' A null column is not copied, so the info's property keeps whatever value it had
             ' when created.
-            If MyBase.IsColumnNull("CertAprov_ep") Then
-                MyBase.SetColumnNull("CertAprov_ep")
-            Else
+            If Not MyBase.IsColumnNull("CertAprov_ep") Then
                 objEquipamentoProtecaoInfo.CertAprov_ep = Me.CertAprov_ep
             End If
 
-            If MyBase.IsColumnNull("CertRegFab_ep") Then
-                MyBase.SetColumnNull("CertRegFab_ep")
-            Else
+            If Not MyBase.IsColumnNull("CertRegFab_ep") Then
                 objEquipamentoProtecaoInfo.CertRegFab_ep = Me.CertRegFab_ep
             End If
 
             objEquipamentoProtecaoInfo.UsoEquip_ep = Me.UsoEquip_ep
 
-            If MyBase.IsColumnNull("Validade_ep") Then
-                MyBase.SetColumnNull("Validade_ep")
-            Else
+            If Not MyBase.IsColumnNull("Validade_ep") Then
                 objEquipamentoProtecaoInfo.Validade_ep = Me.Validade_ep
             End If
 
-            If MyBase.IsColumnNull("Observacao_ep") Then
-                MyBase.SetColumnNull("Observacao_ep")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_ep") Then
                 objEquipamentoProtecaoInfo.Observacao_ep = Me.Observacao_ep
             End If
 

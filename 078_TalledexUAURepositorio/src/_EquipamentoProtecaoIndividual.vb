@@ -1489,9 +1489,7 @@ Public MustInherit Class _EquipamentoProtecaoIndividual
                
             ' A null column is left unset on the info object rather than copied as a default
             ' value.
-            If Me.IsColumnNull("CertifAprovDocAval_epi") Then
-                Me.SetColumnNull("CertifAprovDocAval_epi")
-            Else
+            If Not Me.IsColumnNull("CertifAprovDocAval_epi") Then
                 objEquipamentoProtecaoIndividualInfo.CertifAprovDocAval_epi = Me.CertifAprovDocAval_epi
             End If
             
@@ -1501,9 +1499,7 @@ Public MustInherit Class _EquipamentoProtecaoIndividual
             
             objEquipamentoProtecaoIndividualInfo.DataAlt_epi = Me.DataAlt_epi
                
-            If Me.IsColumnNull("Anexo_epi") Then
-                Me.SetColumnNull("Anexo_epi")
-            Else
+            If Not Me.IsColumnNull("Anexo_epi") Then
                 objEquipamentoProtecaoIndividualInfo.Anexo_epi = Me.Anexo_epi
             End If
         End If

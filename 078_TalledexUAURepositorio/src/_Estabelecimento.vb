@@ -2444,71 +2444,45 @@ Public MustInherit Class _Estabelecimento
             ' For the other columns, a null leaves the matching info field unset.
             objEstabelecimentoInfo.Num_Est = Num_Est
             objEstabelecimentoInfo.CodEmp_Est = CodEmp_Est
-            If IsColumnNull("CodObr_Est") Then
-                SetColumnNull("CodObr_Est")
-            Else
+            If Not IsColumnNull("CodObr_Est") Then
                 objEstabelecimentoInfo.CodObr_Est = CodObr_Est
             End If
-            If IsColumnNull("CodAtvEco_Est") Then
-                SetColumnNull("CodAtvEco_Est")
-            Else
+            If Not IsColumnNull("CodAtvEco_Est") Then
                 objEstabelecimentoInfo.CodAtvEco_Est = CodAtvEco_Est
             End If
-            If IsColumnNull("AliqGilRat_Est") Then
-                SetColumnNull("AliqGilRat_Est")
-            Else
+            If Not IsColumnNull("AliqGilRat_Est") Then
                 objEstabelecimentoInfo.AliqGilRat_Est = AliqGilRat_Est
             End If
-            If IsColumnNull("NumProcRat_Est") Then
-                SetColumnNull("NumProcRat_Est")
-            Else
+            If Not IsColumnNull("NumProcRat_Est") Then
                 objEstabelecimentoInfo.NumProcRat_Est = NumProcRat_Est
             End If
-            If IsColumnNull("Fap_Est") Then
-                SetColumnNull("Fap_Est")
-            Else
+            If Not IsColumnNull("Fap_Est") Then
                 objEstabelecimentoInfo.Fap_Est = Fap_Est
             End If
-            If IsColumnNull("NumProcFap_Est") Then
-                SetColumnNull("NumProcFap_Est")
-            Else
+            If Not IsColumnNull("NumProcFap_Est") Then
                 objEstabelecimentoInfo.NumProcFap_Est = NumProcFap_Est
             End If
-            If IsColumnNull("TipoCaepf_Est") Then
-                SetColumnNull("TipoCaepf_Est")
-            Else
+            If Not IsColumnNull("TipoCaepf_Est") Then
                 objEstabelecimentoInfo.TipoCaepf_Est = TipoCaepf_Est
             End If
-            If IsColumnNull("IndSubstPatrObra_Est") Then
-                SetColumnNull("IndSubstPatrObra_Est")
-            Else
+            If Not IsColumnNull("IndSubstPatrObra_Est") Then
                 objEstabelecimentoInfo.IndSubstPatrObra_Est = IndSubstPatrObra_Est
             End If
-            If IsColumnNull("NumProcAprendiz_Est") Then
-                SetColumnNull("NumProcAprendiz_Est")
-            Else
+            If Not IsColumnNull("NumProcAprendiz_Est") Then
                 objEstabelecimentoInfo.NumProcAprendiz_Est = NumProcAprendiz_Est
             End If
-            If IsColumnNull("NumProcPCD_Est") Then
-                SetColumnNull("NumProcPCD_Est")
-            Else
+            If Not IsColumnNull("NumProcPCD_Est") Then
                 objEstabelecimentoInfo.NumProcPCD_Est = NumProcPCD_Est
             End If
-            If IsColumnNull("DataInicio_Est") Then
-                SetColumnNull("DataInicio_Est")
-            Else
+            If Not IsColumnNull("DataInicio_Est") Then
                 objEstabelecimentoInfo.DataInicio_Est = DataInicio_Est
             End If
-            If IsColumnNull("DataTermino_Est") Then
-                SetColumnNull("DataTermino_Est")
-            Else
+            If Not IsColumnNull("DataTermino_Est") Then
                 objEstabelecimentoInfo.DataTermino_Est = DataTermino_Est
             End If
             objEstabelecimentoInfo.DataAlt_Est = DataAlt_Est
             objEstabelecimentoInfo.UsrAlt_Est = UsrAlt_Est
-            If IsColumnNull("EnviaFAPeSocial_Est") Then
-                SetColumnNull("EnviaFAPeSocial_Est")
-            Else
+            If Not IsColumnNull("EnviaFAPeSocial_Est") Then
                 objEstabelecimentoInfo.EnviaFAPeSocial_Est = EnviaFAPeSocial_Est
             End If
         End If

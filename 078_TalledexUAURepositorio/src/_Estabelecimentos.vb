@@ -1980,9 +1980,7 @@ Public MustInherit Class _Estabelecimentos
 	                objEstabelecimentosInfo.TokenIntegracao_est = Me.TokenIntegracao_est
 	                objEstabelecimentosInfo.DataCad_est = Me.DataCad_est
 	                objEstabelecimentosInfo.AtInat_est = Me.AtInat_est
-                If Me.IsColumnNull("NumProduto_est") Then
-                    Me.SetColumnNull("NumProduto_est")
-                Else
+                If Not Me.IsColumnNull("NumProduto_est") Then
                     objEstabelecimentosInfo.NumProduto_est = Me.NumProduto_est
                 End If
 

@@ -957,25 +957,17 @@ End Sub
 			info.DataCad_EstGTerr = Me.DataCad_EstGTerr
 			' A null column is never copied, so the matching property on the returned info
 			' keeps its default.
-			If Me.IsColumnNull("UsrAlt_EstGTerr") Then
-				Me.SetColumnNull("UsrAlt_EstGTerr")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_EstGTerr") Then
 				info.UsrAlt_EstGTerr = Me.UsrAlt_EstGTerr
 			End If
-			If Me.IsColumnNull("DataAlt_EstGTerr") Then
-				Me.SetColumnNull("DataAlt_EstGTerr")
-			Else
+			If Not Me.IsColumnNull("DataAlt_EstGTerr") Then
 				info.DataAlt_EstGTerr = Me.DataAlt_EstGTerr
 			End If
-			If Me.IsColumnNull("AtInat_EstGTerr") Then
-				Me.SetColumnNull("AtInat_EstGTerr")
-			Else
+			If Not Me.IsColumnNull("AtInat_EstGTerr") Then
 				info.AtInat_EstGTerr = Me.AtInat_EstGTerr
 			End If
 			info.Anexos_EstGTerr = Me.Anexos_EstGTerr
-			If Me.IsColumnNull("Tipo_EstGTerr") Then
-				Me.SetColumnNull("Tipo_EstGTerr")
-			Else
+			If Not Me.IsColumnNull("Tipo_EstGTerr") Then
 				info.Tipo_EstGTerr = Me.Tipo_EstGTerr
 			End If
 		End If

@@ -1583,21 +1583,15 @@ Public MustInherit Class _EstagioTerreno
 
             objEstagioTerrenoInfo.DataCad_EstTerr = Me.DataCad_EstTerr
 
-            If MyBase.IsColumnNull("Anexos_EstTerr") Then
-                MyBase.SetColumnNull("Anexos_EstTerr")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_EstTerr") Then
                 objEstagioTerrenoInfo.Anexos_EstTerr = Me.Anexos_EstTerr
             End If
 
-            If MyBase.IsColumnNull("Observacao_EstTerr") Then
-                MyBase.SetColumnNull("Observacao_EstTerr")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_EstTerr") Then
                 objEstagioTerrenoInfo.Observacao_EstTerr = Me.Observacao_EstTerr
             End If
 
-            If MyBase.IsColumnNull("Tipo_EstTerr") Then
-                MyBase.SetColumnNull("Tipo_EstTerr")
-            Else
+            If Not MyBase.IsColumnNull("Tipo_EstTerr") Then
                 objEstagioTerrenoInfo.Tipo_EstTerr = Me.Tipo_EstTerr
             End If
 

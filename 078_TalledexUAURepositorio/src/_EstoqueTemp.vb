@@ -2500,9 +2500,7 @@ Public MustInherit Class _EstoqueTemp
 			objTemp.EstSai_tmp = Me.EstSai_tmp
 			objTemp.Qtde_tmp = Me.Qtde_tmp
 			objTemp.Preco_tmp = Me.Preco_tmp
-			If Me.IsColumnNull("CompPrecoReal_tmp") Then
-                Me.SetColumnNull("CompPrecoReal_tmp")
-            Else
+			If Not Me.IsColumnNull("CompPrecoReal_tmp") Then
 				objTemp.CompPrecoReal_tmp = Me.CompPrecoReal_tmp
 			End If
 		End If

@@ -1718,22 +1718,16 @@ Public MustInherit Class _EstruturaAprovacao
       objEstruturaAprovacaoInfo.Descricao_EstAp = Me.Descricao_EstAp
       ' For Anexos_EstAp, DataAlt_EstAp and UsrAlt_EstAp a null column is not copied, so the info
       ' property keeps its default.
-      If MyBase.IsColumnNull(ColumnNames.Anexos_EstAp) Then
-        MyBase.SetColumnNull(ColumnNames.Anexos_EstAp)
-      Else
+      If Not MyBase.IsColumnNull(ColumnNames.Anexos_EstAp) Then
         objEstruturaAprovacaoInfo.Anexos_EstAp = Me.Anexos_EstAp
       End If
       objEstruturaAprovacaoInfo.QuemCad_EstAp = Me.QuemCad_EstAp
       objEstruturaAprovacaoInfo.Atlnat_EstAp = Me.Atlnat_EstAp
       objEstruturaAprovacaoInfo.DataCad_EstAp = Me.DataCad_EstAp
-      If MyBase.IsColumnNull(ColumnNames.DataAlt_EstAp) Then
-        MyBase.SetColumnNull(ColumnNames.DataAlt_EstAp)
-      Else
+      If Not MyBase.IsColumnNull(ColumnNames.DataAlt_EstAp) Then
         objEstruturaAprovacaoInfo.DataAlt_EstAp = Me.DataAlt_EstAp
       End If
-      If MyBase.IsColumnNull(ColumnNames.UsrAlt_EstAp) Then
-        MyBase.SetColumnNull(ColumnNames.UsrAlt_EstAp)
-      Else
+      If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_EstAp) Then
         objEstruturaAprovacaoInfo.UsrAlt_EstAp = Me.UsrAlt_EstAp
       End If
       objEstruturaAprovacaoInfo.ValidaPor_EstAp = Me.ValidaPor_EstAp

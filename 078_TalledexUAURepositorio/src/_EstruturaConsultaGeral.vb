@@ -1622,31 +1622,21 @@ Public Class JoinClause
 			info.NumEtc_ecg = Me.NumEtc_ecg
 			info.NumCons_ecg = Me.NumCons_ecg
 			info.Num_ecg = Me.Num_ecg
-               If Me.IsColumnNull(ColumnNames.NumEcgPai_ecg) Then
-                   Me.SetColumnNull(ColumnNames.NumEcgPai_ecg)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.NumEcgPai_ecg) Then
                    info.NumEcgPai_ecg = Me.NumEcgPai_ecg
                End If
-			If Me.IsColumnNull(ColumnNames.NumConsPai_ecg) Then
-                   Me.SetColumnNull(ColumnNames.NumConsPai_ecg)
-               Else
+			If Not Me.IsColumnNull(ColumnNames.NumConsPai_ecg) Then
                    info.NumConsPai_ecg = Me.NumConsPai_ecg
                End If
-               If Me.IsColumnNull(ColumnNames.NumEtcPai_ecg) Then
-                   Me.SetColumnNull(ColumnNames.NumEtcPai_ecg)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.NumEtcPai_ecg) Then
                    info.NumEtcPai_ecg = Me.NumEtcPai_ecg
                End If
 			info.IntExtCons_ecg = Me.IntExtCons_ecg
 			info.IntExtEstrut_ecg = Me.IntExtEstrut_ecg
-               If Me.IsColumnNull(ColumnNames.IntExtConsPai_ecg) Then
-                   Me.SetColumnNull(ColumnNames.IntExtConsPai_ecg)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.IntExtConsPai_ecg) Then
                    info.IntExtConsPai_ecg = Me.IntExtConsPai_ecg
                End If
-               If Me.IsColumnNull(ColumnNames.IntExtEstrutPai_ecg) Then
-                   Me.SetColumnNull(ColumnNames.IntExtEstrutPai_ecg)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.IntExtEstrutPai_ecg) Then
                    info.IntExtEstrutPai_ecg = Me.IntExtEstrutPai_ecg
                End If
 

@@ -177,24 +177,16 @@ Partial Public Class _EstruturaContrato
             EstruturaContratoInfoX.Contrato_est = Me.Contrato_est
             EstruturaContratoInfoX.Item_est = Me.Item_est
             EstruturaContratoInfoX.Sequencia_est = Me.Sequencia_est
-            If Me.IsColumnNull("Serv_est") Then
-                Me.SetColumnNull("Serv_est")
-            Else
+            If Not Me.IsColumnNull("Serv_est") Then
                 EstruturaContratoInfoX.Serv_est = Me.Serv_est
             End If
-            If Me.IsColumnNull("Tipo_est") Then
-                Me.SetColumnNull("Tipo_est")
-            Else
+            If Not Me.IsColumnNull("Tipo_est") Then
                 EstruturaContratoInfoX.Tipo_est = Me.Tipo_est
             End If
-            If Me.IsColumnNull("CodItem_est") Then
-                Me.SetColumnNull("CodItem_est")
-            Else
+            If Not Me.IsColumnNull("CodItem_est") Then
                 EstruturaContratoInfoX.CodItem_est = Me.CodItem_est
             End If
-            If Me.IsColumnNull("Qtde_est") Then
-                Me.SetColumnNull("Qtde_est")
-            Else
+            If Not Me.IsColumnNull("Qtde_est") Then
                 EstruturaContratoInfoX.Qtde_est = Me.Qtde_est
             End If
             EstruturaContratoInfoX.Usuario_est = Me.Usuario_est

@@ -1531,34 +1531,22 @@ Public MustInherit Class _EstruturaContratoHist
 			objInfo.NumHist_esthist = Me.NumHist_esthist
 			objInfo.Item_estHist = Me.Item_estHist
 			objInfo.Sequencia_estHist = Me.Sequencia_estHist
-			If MyBase.IsColumnNull("Serv_estHist") Then
-				MyBase.SetColumnNull("Serv_estHist")
-			Else
+			If Not MyBase.IsColumnNull("Serv_estHist") Then
 				objInfo.Serv_estHist = Me.Serv_estHist
 			End If
-			If MyBase.IsColumnNull("Tipo_estHist") Then
-				MyBase.SetColumnNull("Tipo_estHist")
-			Else
+			If Not MyBase.IsColumnNull("Tipo_estHist") Then
 				objInfo.Tipo_estHist = Me.Tipo_estHist
 			End If
-			If MyBase.IsColumnNull("CodItem_estHist") Then
-				MyBase.SetColumnNull("CodItem_estHist")
-			Else
+			If Not MyBase.IsColumnNull("CodItem_estHist") Then
 				objInfo.CodItem_estHist = Me.CodItem_estHist
 			End If
-			If MyBase.IsColumnNull("Qtde_estHist") Then
-				MyBase.SetColumnNull("Qtde_estHist")
-			Else
+			If Not MyBase.IsColumnNull("Qtde_estHist") Then
 				objInfo.Qtde_estHist = Me.Qtde_estHist
 			End If
-			If MyBase.IsColumnNull("Preco_estHist") Then
-				MyBase.SetColumnNull("Preco_estHist")
-			Else
+			If Not MyBase.IsColumnNull("Preco_estHist") Then
 				objInfo.Preco_estHist = Me.Preco_estHist
 			End If
-			If MyBase.IsColumnNull("Usuario_estHist") Then
-				MyBase.SetColumnNull("Usuario_estHist")
-			Else
+			If Not MyBase.IsColumnNull("Usuario_estHist") Then
 				objInfo.Usuario_estHist = Me.Usuario_estHist
 			End If
 		End If

@@ -2202,51 +2202,37 @@ End Class
        objEstruturaOrcaInfo.Serv_eo = Me.Serv_eo 
        objEstruturaOrcaInfo.Sequencia_eo = Me.Sequencia_eo 
 
-       If MyBase.IsColumnNull("Tipo_eo") Then
-           MyBase.SetColumnNull("Tipo_eo")
-       Else 
+       If Not MyBase.IsColumnNull("Tipo_eo") Then
        objEstruturaOrcaInfo.Tipo_eo = Me.Tipo_eo 
        End If
 
 
-       If MyBase.IsColumnNull("CodItem_eo") Then
-           MyBase.SetColumnNull("CodItem_eo")
-       Else 
+       If Not MyBase.IsColumnNull("CodItem_eo") Then
        objEstruturaOrcaInfo.CodItem_eo = Me.CodItem_eo 
        End If
 
 
-       If MyBase.IsColumnNull("Qtde_eo") Then
-           MyBase.SetColumnNull("Qtde_eo")
-       Else 
+       If Not MyBase.IsColumnNull("Qtde_eo") Then
        objEstruturaOrcaInfo.Qtde_eo = Me.Qtde_eo 
        End If
 
 
-       If MyBase.IsColumnNull("Valor_eo") Then
-           MyBase.SetColumnNull("Valor_eo")
-       Else 
+       If Not MyBase.IsColumnNull("Valor_eo") Then
        objEstruturaOrcaInfo.Valor_eo = Me.Valor_eo 
        End If
 
 
-       If MyBase.IsColumnNull("Usuario_eo") Then
-           MyBase.SetColumnNull("Usuario_eo")
-       Else 
+       If Not MyBase.IsColumnNull("Usuario_eo") Then
        objEstruturaOrcaInfo.Usuario_eo = Me.Usuario_eo 
        End If
 
 
-       If MyBase.IsColumnNull("Dini_eo") Then
-           MyBase.SetColumnNull("Dini_eo")
-       Else 
+       If Not MyBase.IsColumnNull("Dini_eo") Then
        objEstruturaOrcaInfo.Dini_eo = Me.Dini_eo 
        End If
 
 
-       If MyBase.IsColumnNull("Dfim_eo") Then
-           MyBase.SetColumnNull("Dfim_eo")
-       Else 
+       If Not MyBase.IsColumnNull("Dfim_eo") Then
        objEstruturaOrcaInfo.Dfim_eo = Me.Dfim_eo 
        End If
 

@@ -943,39 +943,25 @@ Public MustInherit Class _EstruturaOrcaGe
             myInfo.Sequencia_eo = Me.Sequencia_eo
             ' For a NULL column the value is not copied, so myInfo keeps its own default for
             ' that column. The same applies to each optional column below.
-            If IsColumnNull("Tipo_eo") Then
-                Me.SetColumnNull("Tipo_eo")
-            Else
+            If Not IsColumnNull("Tipo_eo") Then
                 myInfo.Tipo_eo = Me.Tipo_eo
             End If
-            If IsColumnNull("CodItem_eo") Then
-                Me.SetColumnNull("CodItem_eo")
-            Else
+            If Not IsColumnNull("CodItem_eo") Then
                 myInfo.CodItem_eo = Me.CodItem_eo
             End If
-            If IsColumnNull("Qtde_eo") Then
-                Me.SetColumnNull("Qtde_eo")
-            Else
+            If Not IsColumnNull("Qtde_eo") Then
                 myInfo.Qtde_eo = Me.Qtde_eo
             End If
-            If IsColumnNull("Valor_eo") Then
-                Me.SetColumnNull("Valor_eo")
-            Else
+            If Not IsColumnNull("Valor_eo") Then
                 myInfo.Valor_eo = Me.Valor_eo
             End If
-            If IsColumnNull("Usuario_eo") Then
-                Me.SetColumnNull("Usuario_eo")
-            Else
+            If Not IsColumnNull("Usuario_eo") Then
                 myInfo.Usuario_eo = Me.Usuario_eo
             End If
-            If IsColumnNull("Dini_eo") Then
-                Me.SetColumnNull("Dini_eo")
-            Else
+            If Not IsColumnNull("Dini_eo") Then
                 myInfo.Dini_eo = Me.Dini_eo
             End If
-            If IsColumnNull("Dfim_eo") Then
-                Me.SetColumnNull("Dfim_eo")
-            Else
+            If Not IsColumnNull("Dfim_eo") Then
                 myInfo.Dfim_eo = Me.Dfim_eo
             End If
             myInfo.NumGe_eo = Me.NumGe_eo

@@ -1405,24 +1405,16 @@ Public MustInherit Class _EstruturaPlan
 
             objEstruturaPlanInfo.Sequencia_ep = (Me.Sequencia_ep)
             ' A NULL optional column leaves the matching member of the info object unset.
-            If MyBase.IsColumnNull(ColumnNames.Qtde_ep) Then
-                MyBase.SetColumnNull(ColumnNames.Qtde_ep)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Qtde_ep) Then
                 objEstruturaPlanInfo.Qtde_ep = (Me.Qtde_ep)
             End If
-            If MyBase.IsColumnNull(ColumnNames.Usuario_ep) Then
-                MyBase.SetColumnNull(ColumnNames.Usuario_ep)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Usuario_ep) Then
                 objEstruturaPlanInfo.Usuario_ep = (Me.Usuario_ep)
             End If
-            If MyBase.IsColumnNull(ColumnNames.Anexos_ep) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_ep)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_ep) Then
                 objEstruturaPlanInfo.Anexos_ep = (Me.Anexos_ep)
             End If
-            If MyBase.IsColumnNull(ColumnNames.DataCad_ep) Then
-                MyBase.SetColumnNull(ColumnNames.DataCad_ep)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataCad_ep) Then
                 objEstruturaPlanInfo.DataCad_ep = (Me.DataCad_ep)
             End If
         End If

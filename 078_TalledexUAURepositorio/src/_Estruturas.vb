@@ -532,21 +532,15 @@ Public MustInherit Class _Estruturas
 			obj.CodEstru_Est = Me.CodEstru_Est
 			obj.Sequencia_Est = Me.Sequencia_Est
 			' Null columns are not copied, so they keep their EstruturasInfo defaults in obj.
-			If MyBase.IsColumnNull(ColumnNames.Tipo_Est) Then
-				MyBase.SetColumnNull(ColumnNames.Tipo_Est)
-			Else			
+			If Not MyBase.IsColumnNull(ColumnNames.Tipo_Est) Then
 				obj.Tipo_Est = Me.Tipo_Est
 			End If
 			
-			If MyBase.IsColumnNull(ColumnNames.Descricao_Est) Then
-				MyBase.SetColumnNull(ColumnNames.Descricao_Est)
-			Else			
+			If Not MyBase.IsColumnNull(ColumnNames.Descricao_Est) Then
 				obj.Descricao_Est = Me.Descricao_Est
 			End If
 			
-			If MyBase.IsColumnNull(ColumnNames.CodItem_Est) Then
-				MyBase.SetColumnNull(ColumnNames.CodItem_Est)
-			Else			
+			If Not MyBase.IsColumnNull(ColumnNames.CodItem_Est) Then
 				obj.CodItem_Est = Me.CodItem_Est
 			End If
 			

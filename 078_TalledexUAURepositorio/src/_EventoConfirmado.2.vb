@@ -298,9 +298,7 @@ Inherits SqlClientEntity
 					' When the column is empty, the returned object's property is left unassigned
 					' rather than given a value. These checks use literal column names, so a
 					' rename must change them here as well as in EventoConfirmadoColumnNames.
-					If Me.IsColumnNull("NumLote_evtc") Then
-						Me.SetColumnNull("NumLote_evtc")
-					Else
+					If Not Me.IsColumnNull("NumLote_evtc") Then
 						objEventoConfirmadoInfo.NumLote_evtc = Me.NumLote_evtc
 					End If
 
@@ -310,38 +308,28 @@ Inherits SqlClientEntity
 				objEventoConfirmadoInfo.GrupoEvento_evtc = Me.GrupoEvento_evtc
 				objEventoConfirmadoInfo.TipoEnvio_evtc = Me.TipoEnvio_evtc
 
-					If Me.IsColumnNull("ReciboEntrega_evtc") Then
-						Me.SetColumnNull("ReciboEntrega_evtc")
-					Else
+					If Not Me.IsColumnNull("ReciboEntrega_evtc") Then
 						objEventoConfirmadoInfo.ReciboEntrega_evtc = Me.ReciboEntrega_evtc
 					End If
 
 				objEventoConfirmadoInfo.TipoAmbiente_evtc = Me.TipoAmbiente_evtc
 				objEventoConfirmadoInfo.ProcEmissao_evtc = Me.ProcEmissao_evtc
 
-					If Me.IsColumnNull("VerProcEmissao_evtc") Then
-						Me.SetColumnNull("VerProcEmissao_evtc")
-					Else
+					If Not Me.IsColumnNull("VerProcEmissao_evtc") Then
 						objEventoConfirmadoInfo.VerProcEmissao_evtc = Me.VerProcEmissao_evtc
 					End If
 
-					If Me.IsColumnNull("CodResProc_evtc") Then
-						Me.SetColumnNull("CodResProc_evtc")
-					Else
+					If Not Me.IsColumnNull("CodResProc_evtc") Then
 						objEventoConfirmadoInfo.CodResProc_evtc = Me.CodResProc_evtc
 					End If
 
 				objEventoConfirmadoInfo.DtCadastro_evtc = Me.DtCadastro_evtc
 
-					If Me.IsColumnNull("DtEntrega_evtc") Then
-						Me.SetColumnNull("DtEntrega_evtc")
-					Else
+					If Not Me.IsColumnNull("DtEntrega_evtc") Then
 						objEventoConfirmadoInfo.DtEntrega_evtc = Me.DtEntrega_evtc
 					End If
 
-					If Me.IsColumnNull("DtRetorno_evtc") Then
-						Me.SetColumnNull("DtRetorno_evtc")
-					Else
+					If Not Me.IsColumnNull("DtRetorno_evtc") Then
 						objEventoConfirmadoInfo.DtRetorno_evtc = Me.DtRetorno_evtc
 					End If
 
@@ -349,73 +337,51 @@ Inherits SqlClientEntity
 				objEventoConfirmadoInfo.AcaoEvento_evtc = Me.AcaoEvento_evtc
 				objEventoConfirmadoInfo.IdRegistro_evtc = Me.IdRegistro_evtc
 
-					If Me.IsColumnNull("XMLEvento_evtc") Then
-						Me.SetColumnNull("XMLEvento_evtc")
-					Else
+					If Not Me.IsColumnNull("XMLEvento_evtc") Then
 						objEventoConfirmadoInfo.XMLEvento_evtc = Me.XMLEvento_evtc
 					End If
 
 				objEventoConfirmadoInfo.UsrAlt_evtc = Me.UsrAlt_evtc
 
-					If Me.IsColumnNull("CodObr_evtc") Then
-						Me.SetColumnNull("CodObr_evtc")
-					Else
+					If Not Me.IsColumnNull("CodObr_evtc") Then
 						objEventoConfirmadoInfo.CodObr_evtc = Me.CodObr_evtc
 					End If
 
-					If Me.IsColumnNull("NumSeqEvtcRetif_evtc") Then
-						Me.SetColumnNull("NumSeqEvtcRetif_evtc")
-					Else
+					If Not Me.IsColumnNull("NumSeqEvtcRetif_evtc") Then
 						objEventoConfirmadoInfo.NumSeqEvtcRetif_evtc = Me.NumSeqEvtcRetif_evtc
 					End If
 
-					If Me.IsColumnNull("CodEmpEvtcRetif_evtc") Then
-						Me.SetColumnNull("CodEmpEvtcRetif_evtc")
-					Else
+					If Not Me.IsColumnNull("CodEmpEvtcRetif_evtc") Then
 						objEventoConfirmadoInfo.CodEmpEvtcRetif_evtc = Me.CodEmpEvtcRetif_evtc
 					End If
 
-					If Me.IsColumnNull("NumCapRH_evtc") Then
-						Me.SetColumnNull("NumCapRH_evtc")
-					Else
+					If Not Me.IsColumnNull("NumCapRH_evtc") Then
 						objEventoConfirmadoInfo.NumCapRH_evtc = Me.NumCapRH_evtc
 					End If
 
-					If Me.IsColumnNull("DataFolha_evtc") Then
-						Me.SetColumnNull("DataFolha_evtc")
-					Else
+					If Not Me.IsColumnNull("DataFolha_evtc") Then
 						objEventoConfirmadoInfo.DataFolha_evtc = Me.DataFolha_evtc
 					End If
 
-					If Me.IsColumnNull("VersaoLayout_evtc") Then
-						Me.SetColumnNull("VersaoLayout_evtc")
-					Else
+					If Not Me.IsColumnNull("VersaoLayout_evtc") Then
 						objEventoConfirmadoInfo.VersaoLayout_evtc = Me.VersaoLayout_evtc
 					End If
 
-					If Me.IsColumnNull("CodResposta_evtc") Then
-						Me.SetColumnNull("CodResposta_evtc")
-					Else
+					If Not Me.IsColumnNull("CodResposta_evtc") Then
 						objEventoConfirmadoInfo.CodResposta_evtc = Me.CodResposta_evtc
 					End If
 
-					If Me.IsColumnNull("DataInicio_evtc") Then
-						Me.SetColumnNull("DataInicio_evtc")
-					Else
+					If Not Me.IsColumnNull("DataInicio_evtc") Then
 						objEventoConfirmadoInfo.DataInicio_evtc = Me.DataInicio_evtc
 					End If
 
-					If Me.IsColumnNull("DataTermino_evtc") Then
-						Me.SetColumnNull("DataTermino_evtc")
-					Else
+					If Not Me.IsColumnNull("DataTermino_evtc") Then
 						objEventoConfirmadoInfo.DataTermino_evtc = Me.DataTermino_evtc
 					End If
 
 				objEventoConfirmadoInfo.AtInat_evtc = Me.AtInat_evtc
 
-					If Me.IsColumnNull("ReciboManual_evtc") Then
-						Me.SetColumnNull("ReciboManual_evtc")
-					Else
+					If Not Me.IsColumnNull("ReciboManual_evtc") Then
 						objEventoConfirmadoInfo.ReciboManual_evtc = Me.ReciboManual_evtc
 					End If
 

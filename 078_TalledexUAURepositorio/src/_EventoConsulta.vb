@@ -1372,68 +1372,44 @@ Public MustInherit Class _EventoConsulta
             infoData.TipoConsulta_EvtCon  = Me.TipoConsulta_EvtCon
             ' Nullable columns are copied only when not null, so the info object keeps its own
             ' default for a column that is NULL in the row.
-            If Me.IsColumnNull("TipoEvento_EvtCon") Then
-                Me.SetColumnNull("TipoEvento_EvtCon")
-            Else
+            If Not Me.IsColumnNull("TipoEvento_EvtCon") Then
                 infoData.TipoEvento_EvtCon  = Me.TipoEvento_EvtCon
             End If
-            If Me.IsColumnNull("DataInicio_EvtCon") Then
-                Me.SetColumnNull("DataInicio_EvtCon")
-            Else
+            If Not Me.IsColumnNull("DataInicio_EvtCon") Then
                 infoData.DataInicio_EvtCon  = Me.DataInicio_EvtCon
             End If
-            If Me.IsColumnNull("DataTermino_EvtCon") Then
-                Me.SetColumnNull("DataTermino_EvtCon")
-            Else
+            If Not Me.IsColumnNull("DataTermino_EvtCon") Then
                 infoData.DataTermino_EvtCon  = Me.DataTermino_EvtCon
             End If
-            If Me.IsColumnNull("MesAno_EvtCon") Then
-                Me.SetColumnNull("MesAno_EvtCon")
-            Else
+            If Not Me.IsColumnNull("MesAno_EvtCon") Then
                 infoData.MesAno_EvtCon  = Me.MesAno_EvtCon
             End If
-            If Me.IsColumnNull("CPF_EvtCon") Then
-                Me.SetColumnNull("CPF_EvtCon")
-            Else
+            If Not Me.IsColumnNull("CPF_EvtCon") Then
                 infoData.CPF_EvtCon  = Me.CPF_EvtCon
             End If
             infoData.Status_EvtCon  = Me.Status_EvtCon
             infoData.Origem_EvtCon  = Me.Origem_EvtCon
-            If Me.IsColumnNull("ChaveEvento_EvtCon") Then
-                Me.SetColumnNull("ChaveEvento_EvtCon")
-            Else
+            If Not Me.IsColumnNull("ChaveEvento_EvtCon") Then
                 infoData.ChaveEvento_EvtCon  = Me.ChaveEvento_EvtCon
             End If
-            If Me.IsColumnNull("CodRespostaIdChave_EvtCon") Then
-                Me.SetColumnNull("CodRespostaIdChave_EvtCon")
-            Else
+            If Not Me.IsColumnNull("CodRespostaIdChave_EvtCon") Then
                 infoData.CodRespostaIdChave_EvtCon  = Me.CodRespostaIdChave_EvtCon
             End If
-            If Me.IsColumnNull("DescRespostaIdChave_EvtCon") Then
-                Me.SetColumnNull("DescRespostaIdChave_EvtCon")
-            Else
+            If Not Me.IsColumnNull("DescRespostaIdChave_EvtCon") Then
                 infoData.DescRespostaIdChave_EvtCon  = Me.DescRespostaIdChave_EvtCon
             End If
-            If Me.IsColumnNull("ArqRespostaIdChaveXML_EvtCon") Then
-                Me.SetColumnNull("ArqRespostaIdChaveXML_EvtCon")
-            Else
+            If Not Me.IsColumnNull("ArqRespostaIdChaveXML_EvtCon") Then
                 infoData.ArqRespostaIdChaveXML_EvtCon  = Me.ArqRespostaIdChaveXML_EvtCon
             End If
             infoData.DataCad_EvtCon  = Me.DataCad_EvtCon
             infoData.UsrCad_EvtCon  = Me.UsrCad_EvtCon
-            If Me.IsColumnNull("DataAlt_EvtCon") Then
-                Me.SetColumnNull("DataAlt_EvtCon")
-            Else
+            If Not Me.IsColumnNull("DataAlt_EvtCon") Then
                 infoData.DataAlt_EvtCon  = Me.DataAlt_EvtCon
             End If
-            If Me.IsColumnNull("UsrAlt_EvtCon") Then
-                Me.SetColumnNull("UsrAlt_EvtCon")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_EvtCon") Then
                 infoData.UsrAlt_EvtCon  = Me.UsrAlt_EvtCon
             End If
-            If Me.IsColumnNull("OpcaoData_EvtCon") Then
-                Me.SetColumnNull("OpcaoData_EvtCon")
-            Else
+            If Not Me.IsColumnNull("OpcaoData_EvtCon") Then
                 infoData.OpcaoData_EvtCon  = Me.OpcaoData_EvtCon
             End If
 

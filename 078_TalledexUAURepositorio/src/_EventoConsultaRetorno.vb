@@ -793,47 +793,33 @@ Public MustInherit Class _EventoConsultaRetorno
 
       objEventoConsultaRetornoInfo.NumSeqEvtCon_EvtCR = NumSeqEvtCon_EvtCR
 
-      If Me.IsColumnNull(ColumnNames.IDEvento_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.IDEvento_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.IDEvento_EvtCR) Then
         objEventoConsultaRetornoInfo.IDEvento_EvtCR = IDEvento_EvtCR
       End If
 
-      If Me.IsColumnNull(ColumnNames.ReciboEntrega_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.ReciboEntrega_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.ReciboEntrega_EvtCR) Then
         objEventoConsultaRetornoInfo.ReciboEntrega_EvtCR = ReciboEntrega_EvtCR
       End If
 
       objEventoConsultaRetornoInfo.Download_EvtCR = Download_EvtCR
 
-      If Me.IsColumnNull(ColumnNames.ArquivoDownloadXML_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.ArquivoDownloadXML_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.ArquivoDownloadXML_EvtCR) Then
         objEventoConsultaRetornoInfo.ArquivoDownloadXML_EvtCR = ArquivoDownloadXML_EvtCR
       End If
 
-      If Me.IsColumnNull(ColumnNames.CodRespostaDownload_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.CodRespostaDownload_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.CodRespostaDownload_EvtCR) Then
         objEventoConsultaRetornoInfo.CodRespostaDownload_EvtCR = CodRespostaDownload_EvtCR
       End If
 
-      If Me.IsColumnNull(ColumnNames.DescRespostaDownload_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.DescRespostaDownload_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.DescRespostaDownload_EvtCR) Then
         objEventoConsultaRetornoInfo.DescRespostaDownload_EvtCR = DescRespostaDownload_EvtCR
       End If
 
-      If Me.IsColumnNull(ColumnNames.DataDownload_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.DataDownload_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.DataDownload_EvtCR) Then
         objEventoConsultaRetornoInfo.DataDownload_EvtCR = DataDownload_EvtCR
       End If
 
-      If Me.IsColumnNull(ColumnNames.UsrDownload_EvtCR) Then
-        Me.SetColumnNull(ColumnNames.UsrDownload_EvtCR)
-      Else
+      If Not Me.IsColumnNull(ColumnNames.UsrDownload_EvtCR) Then
         objEventoConsultaRetornoInfo.UsrDownload_EvtCR = UsrDownload_EvtCR
       End If
 

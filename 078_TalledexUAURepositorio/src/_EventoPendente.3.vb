@@ -111,13 +111,9 @@ Partial Public MustInherit Class _EventoPendente
       ' name exactly, as in ColumnNames.
       If Not IsColumnNull("NumLote_evtp") Then
         objEventoPendenteInfo.NumLote_evtp = Me.NumLote_evtp
-      Else
-        Me.SetColumnNull("NumLote_evtp")
       End If
       If Not IsColumnNull("ChaveAcesso_evtp") Then
         objEventoPendenteInfo.ChaveAcesso_evtp = Me.ChaveAcesso_evtp
-      Else
-        Me.SetColumnNull("ChaveAcesso_evtp")
       End If
       ' These columns are copied without a null check, so the code relies on them always holding
       ' a value.
@@ -127,90 +123,58 @@ Partial Public MustInherit Class _EventoPendente
       objEventoPendenteInfo.TipoEnvio_evtp = Me.TipoEnvio_evtp
       If Not IsColumnNull("ReciboEntrega_evtp") Then
         objEventoPendenteInfo.ReciboEntrega_evtp = Me.ReciboEntrega_evtp
-      Else
-        Me.SetColumnNull("ReciboEntrega_evtp")
       End If
       objEventoPendenteInfo.TipoAmbiente_evtp = Me.TipoAmbiente_evtp
       objEventoPendenteInfo.ProcEmissao_evtp = Me.ProcEmissao_evtp
       If Not IsColumnNull("VerProcEmissao_evtp") Then
         objEventoPendenteInfo.VerProcEmissao_evtp = Me.VerProcEmissao_evtp
-      Else
-        Me.SetColumnNull("VerProcEmissao_evtp")
       End If
       If Not IsColumnNull("CodResProc_evtp") Then
         objEventoPendenteInfo.CodResProc_evtp = Me.CodResProc_evtp
-      Else
-        Me.SetColumnNull("CodResProc_evtp")
       End If
       objEventoPendenteInfo.DtCadastro_evtp = Me.DtCadastro_evtp
       If Not IsColumnNull("DtEntrega_evtp") Then
         objEventoPendenteInfo.DtEntrega_evtp = Me.DtEntrega_evtp
-      Else
-        Me.SetColumnNull("DtEntrega_evtp")
       End If
       If Not IsColumnNull("DtRetorno_evtp") Then
         objEventoPendenteInfo.DtRetorno_evtp = Me.DtRetorno_evtp
-      Else
-        Me.SetColumnNull("DtRetorno_evtp")
       End If
       objEventoPendenteInfo.Retificacao_evtp = Me.Retificacao_evtp
       objEventoPendenteInfo.AcaoEvento_evtp = Me.AcaoEvento_evtp
       objEventoPendenteInfo.IdRegistro_evtp = Me.IdRegistro_evtp
       If Not IsColumnNull("XMLEvento_evtp") Then
         objEventoPendenteInfo.XMLEvento_evtp = Me.XMLEvento_evtp
-      Else
-        Me.SetColumnNull("XMLEvento_evtp")
       End If
       objEventoPendenteInfo.UsrAlt_evtp = Me.UsrAlt_evtp
       If Not IsColumnNull("CodObr_evtp") Then
         objEventoPendenteInfo.CodObr_evtp = Me.CodObr_evtp
-      Else
-        Me.SetColumnNull("CodObr_evtp")
       End If
       If Not IsColumnNull("CodEmpEvtcRetif_evtp") Then
         objEventoPendenteInfo.CodEmpEvtcRetif_evtp = Me.CodEmpEvtcRetif_evtp
-      Else
-        Me.SetColumnNull("CodEmpEvtcRetif_evtp")
       End If
       If Not IsColumnNull("NumSeqEvtcRetif_evtp") Then
         objEventoPendenteInfo.NumSeqEvtcRetif_evtp = Me.NumSeqEvtcRetif_evtp
-      Else
-        Me.SetColumnNull("NumSeqEvtcRetif_evtp")
       End If
       If Not IsColumnNull("NumCapRH_evtp") Then
         objEventoPendenteInfo.NumCapRH_evtp = Me.NumCapRH_evtp
-      Else
-        Me.SetColumnNull("NumCapRH_evtp")
       End If
       If Not IsColumnNull("DataFolha_evtp") Then
         objEventoPendenteInfo.DataFolha_evtp = Me.DataFolha_evtp
-      Else
-        Me.SetColumnNull("DataFolha_evtp")
       End If
       If Not IsColumnNull("VersaoLayout_evtp") Then
         objEventoPendenteInfo.VersaoLayout_evtp = Me.VersaoLayout_evtp
-      Else
-        Me.SetColumnNull("VersaoLayout_evtp")
       End If
       If Not IsColumnNull("CodResposta_evtp") Then
         objEventoPendenteInfo.CodResposta_evtp = Me.CodResposta_evtp
-      Else
-        Me.SetColumnNull("CodResposta_evtp")
       End If
       If Not IsColumnNull("DataInicio_evtp") Then
         objEventoPendenteInfo.DataInicio_evtp = Me.DataInicio_evtp
-      Else
-        Me.SetColumnNull("DataInicio_evtp")
       End If
       If Not IsColumnNull("DataTermino_evtp") Then
         objEventoPendenteInfo.DataTermino_evtp = Me.DataTermino_evtp
-      Else
-        Me.SetColumnNull("DataTermino_evtp")
       End If
       If Not IsColumnNull("ReciboManual_evtp") Then
         objEventoPendenteInfo.ReciboManual_evtp = Me.ReciboManual_evtp
-      Else
-        Me.SetColumnNull("ReciboManual_evtp")
       End If
     End If
     Return objEventoPendenteInfo

@@ -3246,9 +3246,7 @@ Public MustInherit Class _EventoREINF
 			objEventoREINFInfo.Empresa_evtr = Me.Empresa_evtr
 			' For null columns the info property is left unassigned, so it keeps whatever
 			' default EventoREINFInfo gives it.
-			If Me.IsColumnNull("NumLote_evtr") = True Then
-				MyBase.SetColumnNull("NumLote_evtr")
-			Else
+			If Not Me.IsColumnNull("NumLote_evtr") Then
 				objEventoREINFInfo.NumLote_evtr = Me.NumLote_evtr
 			End If
 
@@ -3256,71 +3254,51 @@ Public MustInherit Class _EventoREINF
 			objEventoREINFInfo.Situacao_evtr = Me.Situacao_evtr
 			objEventoREINFInfo.GrupoEvento_evtr = Me.GrupoEvento_evtr
 			objEventoREINFInfo.TipoEnvio_evtr = Me.TipoEnvio_evtr
-			If Me.IsColumnNull("ReciboEntrega_evtr") = True Then
-				MyBase.SetColumnNull("ReciboEntrega_evtr")
-			Else
+			If Not Me.IsColumnNull("ReciboEntrega_evtr") Then
 				objEventoREINFInfo.ReciboEntrega_evtr = Me.ReciboEntrega_evtr
 			End If
 
 			objEventoREINFInfo.TipoAmbiente_evtr = Me.TipoAmbiente_evtr
 			objEventoREINFInfo.ProcEmissao_evtr = Me.ProcEmissao_evtr
-			If Me.IsColumnNull("VerProcEmissao_evtr") = True Then
-				MyBase.SetColumnNull("VerProcEmissao_evtr")
-			Else
+			If Not Me.IsColumnNull("VerProcEmissao_evtr") Then
 				objEventoREINFInfo.VerProcEmissao_evtr = Me.VerProcEmissao_evtr
 			End If
 
-			If Me.IsColumnNull("CodResProc_evtr") = True Then
-				MyBase.SetColumnNull("CodResProc_evtr")
-			Else
+			If Not Me.IsColumnNull("CodResProc_evtr") Then
 				objEventoREINFInfo.CodResProc_evtr = Me.CodResProc_evtr
 			End If
 
 			objEventoREINFInfo.AcaoEvento_evtr = Me.AcaoEvento_evtr
 			objEventoREINFInfo.IdRegistro_evtr = Me.IdRegistro_evtr
 			objEventoREINFInfo.XMLEvento_evtr = Me.XMLEvento_evtr
-			If Me.IsColumnNull("VersaoLayout_evtr") = True Then
-				MyBase.SetColumnNull("VersaoLayout_evtr")
-			Else
+			If Not Me.IsColumnNull("VersaoLayout_evtr") Then
 				objEventoREINFInfo.VersaoLayout_evtr = Me.VersaoLayout_evtr
 			End If
 
-			If Me.IsColumnNull("DataRetorno_evtr") = True Then
-				MyBase.SetColumnNull("DataRetorno_evtr")
-			Else
+			If Not Me.IsColumnNull("DataRetorno_evtr") Then
 				objEventoREINFInfo.DataRetorno_evtr = Me.DataRetorno_evtr
 			End If
 
-			If Me.IsColumnNull("DataEntrega_evtr") = True Then
-				MyBase.SetColumnNull("DataEntrega_evtr")
-			Else
+			If Not Me.IsColumnNull("DataEntrega_evtr") Then
 				objEventoREINFInfo.DataEntrega_evtr = Me.DataEntrega_evtr
 			End If
 
-			If Me.IsColumnNull("DataInicio_evtr") = True Then
-				MyBase.SetColumnNull("DataInicio_evtr")
-			Else
+			If Not Me.IsColumnNull("DataInicio_evtr") Then
 				objEventoREINFInfo.DataInicio_evtr = Me.DataInicio_evtr
 			End If
 
-			If Me.IsColumnNull("DataTermino_evtr") = True Then
-				MyBase.SetColumnNull("DataTermino_evtr")
-			Else
+			If Not Me.IsColumnNull("DataTermino_evtr") Then
 				objEventoREINFInfo.DataTermino_evtr = Me.DataTermino_evtr
 			End If
 
 			objEventoREINFInfo.DataCadastro_evtr = Me.DataCadastro_evtr
 			objEventoREINFInfo.UsrCad_evtr = Me.UsrCad_evtr
-			If Me.IsColumnNull("NumEventoAlterado_evtr") = True Then
-				MyBase.SetColumnNull("NumEventoAlterado_evtr")
-			Else
+			If Not Me.IsColumnNull("NumEventoAlterado_evtr") Then
 				objEventoREINFInfo.NumEventoAlterado_evtr = Me.NumEventoAlterado_evtr
 			End If
 
 			objEventoREINFInfo.EmpresaEscr_evtr = Me.EmpresaEscr_evtr
-			If Me.IsColumnNull("IdentificadorSCP_evtr") = True Then
-				MyBase.SetColumnNull("IdentificadorSCP_evtr")
-			Else
+			If Not Me.IsColumnNull("IdentificadorSCP_evtr") Then
 				objEventoREINFInfo.IdentificadorSCP_evtr = Me.IdentificadorSCP_evtr
 			End If
 

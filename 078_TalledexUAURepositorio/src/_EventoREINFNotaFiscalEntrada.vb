@@ -1245,9 +1245,7 @@ Public MustInherit Class _EventoREINFNotaFiscalEntrada
 			objEventoREINFNotaFiscalEntradaInfo.NumNF_evtrnf = NumNF_evtrnf
 			objEventoREINFNotaFiscalEntradaInfo.NumEvento_evtrnf = NumEvento_evtrnf
 			' For a null payment date, the info's date is left at its default value.
-			If IsColumnNull("DataPagamento_evtrnf") = True Then
-				SetColumnNull("DataPagamento_evtrnf")
-			Else
+			If Not IsColumnNull("DataPagamento_evtrnf") Then
 				objEventoREINFNotaFiscalEntradaInfo.DataPagamento_evtrnf = DataPagamento_evtrnf
 			End If
 			' Unlike AddNew, this copies the key, so the returned info carries the row's

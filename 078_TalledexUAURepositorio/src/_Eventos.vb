@@ -1047,51 +1047,35 @@ Public MustInherit Class _Eventos
 		If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
 
 			' Null columns are not copied, so the info keeps its default value for them.
-			If Me.IsColumnNull("Chave_ev") Then
-				Me.SetColumnNull("Chave_ev")
-			Else
+			If Not Me.IsColumnNull("Chave_ev") Then
 				objEventosInfo.Chave_ev = Me.Chave_ev
 			End If
 
-			If Me.IsColumnNull("Objeto_ev") Then
-				Me.SetColumnNull("Objeto_ev")
-			Else
+			If Not Me.IsColumnNull("Objeto_ev") Then
 				objEventosInfo.Objeto_ev = Me.Objeto_ev
 			End If
 
-			If Me.IsColumnNull("Data_ev") Then
-				Me.SetColumnNull("Data_ev")
-			Else
+			If Not Me.IsColumnNull("Data_ev") Then
 				objEventosInfo.Data_ev = Me.Data_ev
 			End If
 
-			If Me.IsColumnNull("Hora_ev") Then
-				Me.SetColumnNull("Hora_ev")
-			Else
+			If Not Me.IsColumnNull("Hora_ev") Then
 				objEventosInfo.Hora_ev = Me.Hora_ev
 			End If
 
-			If Me.IsColumnNull("Evento_ev") Then
-				Me.SetColumnNull("Evento_ev")
-			Else
+			If Not Me.IsColumnNull("Evento_ev") Then
 				objEventosInfo.Evento_ev = Me.Evento_ev
 			End If
 
-			If Me.IsColumnNull("Usuario_ev") Then
-				Me.SetColumnNull("Usuario_ev")
-			Else
+			If Not Me.IsColumnNull("Usuario_ev") Then
 				objEventosInfo.Usuario_ev = Me.Usuario_ev
 			End If
 
-			If Me.IsColumnNull("Origem_ev") Then
-				Me.SetColumnNull("Origem_ev")
-			Else
+			If Not Me.IsColumnNull("Origem_ev") Then
 				objEventosInfo.Origem_ev = Me.Origem_ev
 			End If
 
-			If Me.IsColumnNull("Descricao_ev") Then
-				Me.SetColumnNull("Descricao_ev")
-			Else
+			If Not Me.IsColumnNull("Descricao_ev") Then
 				objEventosInfo.Descricao_ev = Me.Descricao_ev
 			End If
 

@@ -1166,19 +1166,13 @@ Public MustInherit Class _Evidencia
                objEvidenciaInfo.NumTipCapaci_Ev = Me.NumTipCapaci_Ev
                ' A null column leaves the matching info property unassigned instead of copying a
                ' value.
-               If (Me.IsColumnNull(ColumnNames.Evidencia_Ev)) Then
-                   Me.SetColumnNull(ColumnNames.Evidencia_Ev)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Evidencia_Ev) Then
                    objEvidenciaInfo.Evidencia_Ev = Me.Evidencia_Ev
                End If
-               If (Me.IsColumnNull(ColumnNames.DataAlt_Ev)) Then
-                   Me.SetColumnNull(ColumnNames.DataAlt_Ev)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.DataAlt_Ev) Then
                    objEvidenciaInfo.DataAlt_Ev = Me.DataAlt_Ev
                End If
-               If (Me.IsColumnNull(ColumnNames.UsrAlt_Ev)) Then
-                   Me.SetColumnNull(ColumnNames.UsrAlt_Ev)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.UsrAlt_Ev) Then
                    objEvidenciaInfo.UsrAlt_Ev = Me.UsrAlt_Ev
                End If
            End If

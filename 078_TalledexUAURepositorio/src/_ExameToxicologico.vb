@@ -926,27 +926,19 @@ Public MustInherit Class _ExameToxicologico
             objExameToxicologicoInfo.NumCapRH_Etx = Me.NumCapRH_Etx
             objExameToxicologicoInfo.CodigoExame_Etx = Me.CodigoExame_Etx
             objExameToxicologicoInfo.DataExame_Etx = Me.DataExame_Etx
-            If Me.IsColumnNull(ColumnNames.CodPesLaboratorio_Etx) Then
-                Me.SetColumnNull(ColumnNames.CodPesLaboratorio_Etx)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodPesLaboratorio_Etx) Then
                 objExameToxicologicoInfo.CodPesLaboratorio_Etx = Me.CodPesLaboratorio_Etx
             End If
-            If Me.IsColumnNull(ColumnNames.CRMcMed_Etx) Then
-                Me.SetColumnNull(ColumnNames.CRMcMed_Etx)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CRMcMed_Etx) Then
                 objExameToxicologicoInfo.CRMcMed_Etx = Me.CRMcMed_Etx
             End If
-            If Me.IsColumnNull(ColumnNames.UFcMed_Etx) Then
-                Me.SetColumnNull(ColumnNames.UFcMed_Etx)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UFcMed_Etx) Then
                 objExameToxicologicoInfo.UFcMed_Etx = Me.UFcMed_Etx
             End If
             objExameToxicologicoInfo.UsrCad_Etx = Me.UsrCad_Etx
             objExameToxicologicoInfo.DataCad_Etx = Me.DataCad_Etx
             objExameToxicologicoInfo.Sequencia_Etx = Me.Sequencia_Etx
-            If Me.IsColumnNull(ColumnNames.Anexos_Etx) Then
-                Me.SetColumnNull(ColumnNames.Anexos_Etx)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_Etx) Then
                 objExameToxicologicoInfo.Anexos_Etx = Me.Anexos_Etx
             End If
         End If

@@ -204,18 +204,14 @@ Partial Public MustInherit Class _ExcluMail
 		entity_info.From_mail = Me.From_mail
 		entity_info.Dthrsend_mail = Me.Dthrsend_mail
 		' NULL dates are not copied, so the info object keeps its own default value for them.
-		If Me.IsColumnNull(ColumnNames.Dthrread_mail) Then
-			Me.SetColumnNull(ColumnNames.Dthrread_mail)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Dthrread_mail) Then
 			entity_info.Dthrread_mail = Me.Dthrread_mail
 		End If
 		entity_info.Msg_mail = Me.Msg_mail
 		entity_info.Stsend_mail = Me.Stsend_mail
 		entity_info.Stread_mail = Me.Stread_mail
 		entity_info.Ass_mail = Me.Ass_mail
-		If Me.IsColumnNull(ColumnNames.Dtharquiv_mail) Then
-			Me.SetColumnNull(ColumnNames.Dtharquiv_mail)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Dtharquiv_mail) Then
 			entity_info.Dtharquiv_mail = Me.Dtharquiv_mail
 		End If
 		entity_info.Num_mail = Me.Num_mail

@@ -525,14 +525,10 @@ Public MustInherit Class _ExposicaoRiscoFunc
             info.NumCapRH_ExpRFun = Me.NumCapRH_ExpRFun
             info.DataInicio_ExpRFun = Me.DataInicio_ExpRFun
             ' A null column is not copied, so the matching info field keeps its own default value.
-            If MyBase.IsColumnNull("DataTermino_ExpRFun") Then
-                MyBase.SetColumnNull("DataTermino_ExpRFun")
-            Else
+            If Not MyBase.IsColumnNull("DataTermino_ExpRFun") Then
                 info.DataTermino_ExpRFun = Me.DataTermino_ExpRFun
             End If
-            If MyBase.IsColumnNull("Anexos_ExpRFun") Then
-                MyBase.SetColumnNull("Anexos_ExpRFun")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_ExpRFun") Then
                 info.Anexos_ExpRFun = Me.Anexos_ExpRFun
             End If
             info.DataAlt_ExpRFun = Me.DataAlt_ExpRFun

@@ -2105,34 +2105,22 @@ End Class
             objExtratoInfo.Numero_doc = Numero_doc
             objExtratoInfo.Data_doc = Data_doc
             objExtratoInfo.Tipo_doc = Tipo_doc
-            if MyBase.IsColumnNull("Descricao_doc") then
-                MyBase.SetColumnNull("Descricao_doc")
-            Else
+            If Not MyBase.IsColumnNull("Descricao_doc") Then
                 objExtratoInfo.Descricao_doc = Descricao_doc
             End If
-            if MyBase.IsColumnNull("Valor_doc") then
-                MyBase.SetColumnNull("Valor_doc")
-            Else
+            If Not MyBase.IsColumnNull("Valor_doc") Then
                 objExtratoInfo.Valor_doc = Valor_doc
             End If
-            if MyBase.IsColumnNull("Status_doc") then
-                MyBase.SetColumnNull("Status_doc")
-            Else
+            If Not MyBase.IsColumnNull("Status_doc") Then
                 objExtratoInfo.Status_doc = Status_doc
             End If
-            if MyBase.IsColumnNull("Anexos_Doc") then
-                MyBase.SetColumnNull("Anexos_Doc")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_Doc") Then
                 objExtratoInfo.Anexos_Doc = Anexos_Doc
             End If
-            if MyBase.IsColumnNull("UsrCad_doc") then
-                MyBase.SetColumnNull("UsrCad_doc")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_doc") Then
                 objExtratoInfo.UsrCad_doc = UsrCad_doc
             End If
-            if MyBase.IsColumnNull("DataCad_doc") then
-                MyBase.SetColumnNull("DataCad_doc")
-            Else
+            If Not MyBase.IsColumnNull("DataCad_doc") Then
                 objExtratoInfo.DataCad_doc = DataCad_doc
             End If
         End If

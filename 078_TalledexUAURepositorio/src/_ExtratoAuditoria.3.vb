@@ -608,51 +608,33 @@ Partial Public MustInherit Class _ExtratoAuditoria
             Dados.ValDifSaldoFim_exa = Me.ValDifSaldoFim_exa
             Dados.StatusControleFin_exa = Me.StatusControleFin_exa
             ' When an optional column is null, the matching Info field is left at its default.
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.CodigoCmf_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.CodigoCmf_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.CodigoCmf_exa) Then
                 Dados.CodigoCmf_exa = Me.CodigoCmf_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ObsValidacao_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.ObsValidacao_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ObsValidacao_exa) Then
                 Dados.ObsValidacao_exa = Me.ObsValidacao_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.DataValidacao_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.DataValidacao_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.DataValidacao_exa) Then
                 Dados.DataValidacao_exa = Me.DataValidacao_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.UsrValidou_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.UsrValidou_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.UsrValidou_exa) Then
                 Dados.UsrValidou_exa = Me.UsrValidou_exa
             End If
             Dados.PossuiRetroativo_exa = Me.PossuiRetroativo_exa
             Dados.DataExtrato_exa = Me.DataExtrato_exa
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ArquivoExtrato_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.ArquivoExtrato_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ArquivoExtrato_exa) Then
                 Dados.ArquivoExtrato_exa = Me.ArquivoExtrato_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ValSaldoBloqueado24h_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.ValSaldoBloqueado24h_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ValSaldoBloqueado24h_exa) Then
                 Dados.ValSaldoBloqueado24h_exa = Me.ValSaldoBloqueado24h_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ValSaldoBloqueadoAcima24h_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.ValSaldoBloqueadoAcima24h_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.ValSaldoBloqueadoAcima24h_exa) Then
                 Dados.ValSaldoBloqueadoAcima24h_exa = Me.ValSaldoBloqueadoAcima24h_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.NomeArquivo_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.NomeArquivo_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.NomeArquivo_exa) Then
                 Dados.NomeArquivo_exa = Me.NomeArquivo_exa
             End If
-            If Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.LocalArquivo_exa) Then
-                Me.SetColumnNull(_ExtratoAuditoria.ColumnNames.LocalArquivo_exa)
-            Else
+            If Not Me.IsColumnNull(_ExtratoAuditoria.ColumnNames.LocalArquivo_exa) Then
                 Dados.LocalArquivo_exa = Me.LocalArquivo_exa
             End If
 

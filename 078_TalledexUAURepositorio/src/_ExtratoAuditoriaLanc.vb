@@ -838,35 +838,25 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 			objExtratoAuditoriaLancInfo.ValLanc_eal = Me.ValLanc_eal
 			objExtratoAuditoriaLancInfo.CodHistBanco_eal = Me.CodHistBanco_eal
 
-			If MyBase.IsColumnNull(ColumnNames.DescHistBanco_eal) Then
-				MyBase.SetColumnNull(ColumnNames.DescHistBanco_eal)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DescHistBanco_eal) Then
 				objExtratoAuditoriaLancInfo.DescHistBanco_eal = Me.DescHistBanco_eal
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.CodCategLanc_eal) Then
-				MyBase.SetColumnNull(ColumnNames.CodCategLanc_eal)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodCategLanc_eal) Then
 				objExtratoAuditoriaLancInfo.CodCategLanc_eal = Me.CodCategLanc_eal
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.DescCategLanc_eal) Then
-				MyBase.SetColumnNull(ColumnNames.DescCategLanc_eal)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DescCategLanc_eal) Then
 				objExtratoAuditoriaLancInfo.DescCategLanc_eal = Me.DescCategLanc_eal
 			End If
 
 			objExtratoAuditoriaLancInfo.DataExtrato_eal = Me.DataExtrato_eal
 
-			If MyBase.IsColumnNull(ColumnNames.LinhaArq_eal) Then
-				MyBase.SetColumnNull(ColumnNames.LinhaArq_eal)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.LinhaArq_eal) Then
 				objExtratoAuditoriaLancInfo.LinhaArq_eal = Me.LinhaArq_eal
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.ProcessouUAU_eal) Then
-				MyBase.SetColumnNull(ColumnNames.ProcessouUAU_eal)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ProcessouUAU_eal) Then
 				objExtratoAuditoriaLancInfo.ProcessouUAU_eal = Me.ProcessouUAU_eal
 			End If
 

@@ -1951,27 +1951,19 @@ Public MustInherit Class _ExtratoDevolucaoMaterial
 			extratodevolucaomaterialInfo.Tipo_edm = Me.Tipo_edm
             ' Nullable columns are copied into the info only when not null. When they are null,
             ' the info keeps its own default for that field.
-            If IsColumnNull("NumDev_edm") Then
-				Me.SetColumnNull("NumDev_edm")
-			Else 
+            If Not IsColumnNull("NumDev_edm") Then
 				extratodevolucaomaterialInfo.NumDev_edm = Me.NumDev_edm
 			End If
 			extratodevolucaomaterialInfo.UsrCad_edm = Me.UsrCad_edm
 			extratodevolucaomaterialInfo.Anexos_edm = Me.Anexos_edm
 			extratodevolucaomaterialInfo.EmailForn_edm = Me.EmailForn_edm
-            If IsColumnNull("Cap_edm") Then
-				Me.SetColumnNull("Cap_edm")
-			Else 
+            If Not IsColumnNull("Cap_edm") Then
 				extratodevolucaomaterialInfo.Cap_edm = Me.Cap_edm
 			End If
-            If IsColumnNull("HistLanc_edm") Then
-				Me.SetColumnNull("HistLanc_edm")
-			Else 
+            If Not IsColumnNull("HistLanc_edm") Then
 				extratodevolucaomaterialInfo.HistLanc_edm = Me.HistLanc_edm
 			End If
-            If IsColumnNull("HistLancPago_edm") Then
-				Me.SetColumnNull("HistLancPago_edm")
-			Else 
+            If Not IsColumnNull("HistLancPago_edm") Then
 				extratodevolucaomaterialInfo.HistLancPago_edm = Me.HistLancPago_edm
 			End If
 

@@ -802,63 +802,43 @@ Public MustInherit Class _FEstoque
 
             ' A null column leaves the matching info field unset, the same pattern as the columns
             ' below.
-            If IsColumnNull("NumProc_Est") Then
-                Me.SetColumnNull("NumProc_Est")
-            Else
+            If Not IsColumnNull("NumProc_Est") Then
                 objFEstoqueInfo.NumProc_Est = Me.NumProc_Est
             End If
 
-            If IsColumnNull("Obra_Est") Then
-                Me.SetColumnNull("Obra_Est")
-            Else
+            If Not IsColumnNull("Obra_Est") Then
                 objFEstoqueInfo.Obra_Est = Me.Obra_Est
             End If
 
-            If IsColumnNull("NumCot_Est") Then
-                Me.SetColumnNull("NumCot_Est")
-            Else
+            If Not IsColumnNull("NumCot_Est") Then
                 objFEstoqueInfo.NumCot_Est = Me.NumCot_Est
             End If
 
-            If IsColumnNull("Ins_Est") Then
-                Me.SetColumnNull("Ins_Est")
-            Else
+            If Not IsColumnNull("Ins_Est") Then
                 objFEstoqueInfo.Ins_Est = Me.Ins_Est
             End If
 
-            If IsColumnNull("DataCad_Est") Then
-                Me.SetColumnNull("DataCad_Est")
-            Else
+            If Not IsColumnNull("DataCad_Est") Then
                 objFEstoqueInfo.DataCad_Est = Me.DataCad_Est
             End If
 
-            If IsColumnNull("Qtde_Est") Then
-                Me.SetColumnNull("Qtde_Est")
-            Else
+            If Not IsColumnNull("Qtde_Est") Then
                 objFEstoqueInfo.Qtde_Est = Me.Qtde_Est
             End If
 
-            If IsColumnNull("ValPrecoUnit_Est") Then
-                Me.SetColumnNull("ValPrecoUnit_Est")
-            Else
+            If Not IsColumnNull("ValPrecoUnit_Est") Then
                 objFEstoqueInfo.ValPrecoUnit_Est = Me.ValPrecoUnit_Est
             End If
 
-            If IsColumnNull("Status_Est") Then
-                Me.SetColumnNull("Status_Est")
-            Else
+            If Not IsColumnNull("Status_Est") Then
                 objFEstoqueInfo.Status_Est = Me.Status_Est
             End If
 
-            If IsColumnNull("ControlaEst_Est") Then
-                Me.SetColumnNull("ControlaEst_Est")
-            Else
+            If Not IsColumnNull("ControlaEst_Est") Then
                 objFEstoqueInfo.ControlaEst_Est = Me.ControlaEst_Est
             End If
 
-            If IsColumnNull("NumOC_Est") Then
-                Me.SetColumnNull("NumOC_Est")
-            Else
+            If Not IsColumnNull("NumOC_Est") Then
                 objFEstoqueInfo.NumOC_Est = Me.NumOC_Est
             End If
 

@@ -2258,27 +2258,19 @@ Public MustInherit Class _FVSUnidade
 			objFVSUnidadeInfo.NumPer_FvsUn = Me.NumPer_FvsUn
 			' A null optional column is left at the info's default instead of being read as a
 			' typed value.
-			If MyBase.IsColumnNull(ColumnNames.Anexos_FvsUn) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_FvsUn)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_FvsUn) Then
 				objFVSUnidadeInfo.Anexos_FvsUn = Me.Anexos_FvsUn
 			End If
 			objFVSUnidadeInfo.UsrAlt_FvsUn = Me.UsrAlt_FvsUn
 			objFVSUnidadeInfo.DataAlt_FvsUn = Me.DataAlt_FvsUn
-			If MyBase.IsColumnNull(ColumnNames.Origem_FvsUn) Then
-				MyBase.SetColumnNull(ColumnNames.Origem_FvsUn)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Origem_FvsUn) Then
 				objFVSUnidadeInfo.Origem_FvsUn = Me.Origem_FvsUn
 			End If
 			objFVSUnidadeInfo.Aprovada_FvsUn = Me.Aprovada_FvsUn
-			If MyBase.IsColumnNull(ColumnNames.UsrAprov_FvsUn) Then
-				MyBase.SetColumnNull(ColumnNames.UsrAprov_FvsUn)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrAprov_FvsUn) Then
 				objFVSUnidadeInfo.UsrAprov_FvsUn = Me.UsrAprov_FvsUn
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataAprov_FvsUn) Then
-				MyBase.SetColumnNull(ColumnNames.DataAprov_FvsUn)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataAprov_FvsUn) Then
 				objFVSUnidadeInfo.DataAprov_FvsUn = Me.DataAprov_FvsUn
 			End If
 

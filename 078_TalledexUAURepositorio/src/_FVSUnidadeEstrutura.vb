@@ -2652,27 +2652,19 @@ Public MustInherit Class _FVSUnidadeEstrutura
                 objFVSUnidadeEstruturaInfo.CodItem_FvsUnEst = Me.CodItem_FvsUnEst
                 ' When an optional column is null, the matching field in the returned info object
                 ' is left unset.
-                If MyBase.IsColumnNull(ColumnNames.Anexos_FvsUnEst) Then
-                    MyBase.SetColumnNull(ColumnNames.Anexos_FvsUnEst)
-                Else
+                If Not MyBase.IsColumnNull(ColumnNames.Anexos_FvsUnEst) Then
                     objFVSUnidadeEstruturaInfo.Anexos_FvsUnEst = Me.Anexos_FvsUnEst
                 End If
                 objFVSUnidadeEstruturaInfo.UsrAlt_FvsUnEst = Me.UsrAlt_FvsUnEst
                 objFVSUnidadeEstruturaInfo.DataAlt_FvsUnEst = Me.DataAlt_FvsUnEst
-                If MyBase.IsColumnNull(ColumnNames.Origem_FvsUnEst) Then
-                    MyBase.SetColumnNull(ColumnNames.Origem_FvsUnEst)
-                Else
+                If Not MyBase.IsColumnNull(ColumnNames.Origem_FvsUnEst) Then
                     objFVSUnidadeEstruturaInfo.Origem_FvsUnEst = Me.Origem_FvsUnEst
                 End If
                 objFVSUnidadeEstruturaInfo.Aprovada_FvsUnEst = Me.Aprovada_FvsUnEst
-                If MyBase.IsColumnNull(ColumnNames.UsrAprov_FvsUnEst) Then
-                    MyBase.SetColumnNull(ColumnNames.UsrAprov_FvsUnEst)
-                Else
+                If Not MyBase.IsColumnNull(ColumnNames.UsrAprov_FvsUnEst) Then
                     objFVSUnidadeEstruturaInfo.UsrAprov_FvsUnEst = Me.UsrAprov_FvsUnEst
                 End If
-                If MyBase.IsColumnNull(ColumnNames.DataAprov_FvsUnEst) Then
-                    MyBase.SetColumnNull(ColumnNames.DataAprov_FvsUnEst)
-                Else
+                If Not MyBase.IsColumnNull(ColumnNames.DataAprov_FvsUnEst) Then
                     objFVSUnidadeEstruturaInfo.DataAprov_FvsUnEst = Me.DataAprov_FvsUnEst
                 End If
 

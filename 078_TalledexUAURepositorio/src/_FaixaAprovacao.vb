@@ -654,9 +654,8 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 			objFaixaAprovacaoInfo.ValorInicial_faixaAp = Me.ValorInicial_faixaAp
 			' A null end value leaves the info object's ValorFinal_faixaAp unset instead of
 			' copying a number.
-			If IsColumnNull("ValorFinal_faixaAp") Then
-				SetColumnNull("ValorFinal_faixaAp")
-			Else : objFaixaAprovacaoInfo.ValorFinal_faixaAp = Me.ValorFinal_faixaAp
+			If Not IsColumnNull("ValorFinal_faixaAp") Then
+			    objFaixaAprovacaoInfo.ValorFinal_faixaAp = Me.ValorFinal_faixaAp
 			End If
 			objFaixaAprovacaoInfo.QtdeAprovacao_faixaAp = Me.QtdeAprovacao_faixaAp
 		End If

@@ -1612,15 +1612,11 @@ Public MustInherit Class _FatorLocalizacaoCrd
             
             ' When DataAlt_flc or Anexo_flc is null here, the matching field of the returned info
             ' is left unassigned.
-            If Me.IsColumnNull("DataAlt_flc") Then
-                Me.SetColumnNull("DataAlt_flc")
-            Else
+            If Not Me.IsColumnNull("DataAlt_flc") Then
                 objFatorLocalizacaoCrdInfo.DataAlt_flc = Me.DataAlt_flc
             End If
 
-            If Me.IsColumnNull("Anexo_flc") Then
-                Me.SetColumnNull("Anexo_flc")
-            Else
+            If Not Me.IsColumnNull("Anexo_flc") Then
                 objFatorLocalizacaoCrdInfo.Anexo_flc = Me.Anexo_flc
             End If
 

@@ -3797,123 +3797,83 @@ Public MustInherit Class _FechaApur
 
             ' For a null column the info property is left unassigned, so it keeps the info
             ' object's default value.
-            If Me.IsColumnNull("Status_fa") Then
-                Me.SetColumnNull(ColumnNames.Status_fa)
-            Else
+            If Not Me.IsColumnNull("Status_fa") Then
                 objFechaApurInfo.Status_fa = Me.Status_fa
             End If
 
-            If Me.IsColumnNull("Quem_fa") Then
-                Me.SetColumnNull(ColumnNames.Quem_fa)
-            Else
+            If Not Me.IsColumnNull("Quem_fa") Then
                 objFechaApurInfo.Quem_fa = Me.Quem_fa
             End If
 
-            If Me.IsColumnNull("OutDebDI_fa") Then
-                Me.SetColumnNull(ColumnNames.OutDebDI_fa)
-            Else
+            If Not Me.IsColumnNull("OutDebDI_fa") Then
                 objFechaApurInfo.OutDebDI_fa = Me.OutDebDI_fa
             End If
 
-            If Me.IsColumnNull("EstCreDI_fa") Then
-                Me.SetColumnNull(ColumnNames.EstCreDI_fa)
-            Else
+            If Not Me.IsColumnNull("EstCreDI_fa") Then
                 objFechaApurInfo.EstCreDI_fa = Me.EstCreDI_fa
             End If
 
-            If Me.IsColumnNull("OutCreCI_fa") Then
-                Me.SetColumnNull(ColumnNames.OutCreCI_fa)
-            Else
+            If Not Me.IsColumnNull("OutCreCI_fa") Then
                 objFechaApurInfo.OutCreCI_fa = Me.OutCreCI_fa
             End If
 
-            If Me.IsColumnNull("EstDebCI_fa") Then
-                Me.SetColumnNull(ColumnNames.EstDebCI_fa)
-            Else
+            If Not Me.IsColumnNull("EstDebCI_fa") Then
                 objFechaApurInfo.EstDebCI_fa = Me.EstDebCI_fa
             End If
 
-            If Me.IsColumnNull("DeducAp_fa") Then
-                Me.SetColumnNull(ColumnNames.DeducAp_fa)
-            Else
+            If Not Me.IsColumnNull("DeducAp_fa") Then
                 objFechaApurInfo.DeducAp_fa = Me.DeducAp_fa
             End If
 
-            If Me.IsColumnNull("SaldoTrans_fa") Then
-                Me.SetColumnNull(ColumnNames.SaldoTrans_fa)
-            Else
+            If Not Me.IsColumnNull("SaldoTrans_fa") Then
                 objFechaApurInfo.SaldoTrans_fa = Me.SaldoTrans_fa
             End If
 
-            If Me.IsColumnNull("NumRec_fa") Then
-                Me.SetColumnNull(ColumnNames.NumRec_fa)
-            Else
+            If Not Me.IsColumnNull("NumRec_fa") Then
                 objFechaApurInfo.NumRec_fa = Me.NumRec_fa
             End If
 
-            If Me.IsColumnNull("DataRec_fa") Then
-                Me.SetColumnNull(ColumnNames.DataRec_fa)
-            Else
+            If Not Me.IsColumnNull("DataRec_fa") Then
                 objFechaApurInfo.DataRec_fa = Me.DataRec_fa
             End If
 
-            If Me.IsColumnNull("VlOrgRec_fa") Then
-                Me.SetColumnNull(ColumnNames.VlOrgRec_fa)
-            Else
+            If Not Me.IsColumnNull("VlOrgRec_fa") Then
                 objFechaApurInfo.VlOrgRec_fa = Me.VlOrgRec_fa
             End If
 
-            If Me.IsColumnNull("DataEntInf_fa") Then
-                Me.SetColumnNull(ColumnNames.DataEntInf_fa)
-            Else
+            If Not Me.IsColumnNull("DataEntInf_fa") Then
                 objFechaApurInfo.DataEntInf_fa = Me.DataEntInf_fa
             End If
 
-            If Me.IsColumnNull("LocalEntInf_fa") Then
-                Me.SetColumnNull(ColumnNames.LocalEntInf_fa)
-            Else
+            If Not Me.IsColumnNull("LocalEntInf_fa") Then
                 objFechaApurInfo.LocalEntInf_fa = Me.LocalEntInf_fa
             End If
 
-            If Me.IsColumnNull("CodigoObrigacao_fa") Then
-                Me.SetColumnNull(ColumnNames.CodigoObrigacao_fa)
-            Else
+            If Not Me.IsColumnNull("CodigoObrigacao_fa") Then
                 objFechaApurInfo.CodigoObrigacao_fa = Me.CodigoObrigacao_fa
             End If
 
-            If Me.IsColumnNull("DataVenc_fa") Then
-                Me.SetColumnNull(ColumnNames.DataVenc_fa)
-            Else
+            If Not Me.IsColumnNull("DataVenc_fa") Then
                 objFechaApurInfo.DataVenc_fa = Me.DataVenc_fa
             End If
 
-            If Me.IsColumnNull("NumCimp_fa") Then
-                Me.SetColumnNull(ColumnNames.NumCimp_fa)
-            Else
+            If Not Me.IsColumnNull("NumCimp_fa") Then
                 objFechaApurInfo.NumCimp_fa = Me.NumCimp_fa
             End If
 
-            If Me.IsColumnNull("NumeroProcesso_fa") Then
-                Me.SetColumnNull(ColumnNames.NumeroProcesso_fa)
-            Else
+            If Not Me.IsColumnNull("NumeroProcesso_fa") Then
                 objFechaApurInfo.NumeroProcesso_fa = Me.NumeroProcesso_fa
             End If
 
-            If Me.IsColumnNull("IndicadorOrigemProc_fa") Then
-                Me.SetColumnNull(ColumnNames.IndicadorOrigemProc_fa)
-            Else
+            If Not Me.IsColumnNull("IndicadorOrigemProc_fa") Then
                 objFechaApurInfo.IndicadorOrigemProc_fa = Me.IndicadorOrigemProc_fa
             End If
 
-            If Me.IsColumnNull("DescrProcesso_fa") Then
-                Me.SetColumnNull(ColumnNames.DescrProcesso_fa)
-            Else
+            If Not Me.IsColumnNull("DescrProcesso_fa") Then
                 objFechaApurInfo.DescrProcesso_fa = Me.DescrProcesso_fa
             End If
 
-            If Me.IsColumnNull("DescrCompl_fa") Then
-                Me.SetColumnNull(ColumnNames.DescrCompl_fa)
-            Else
+            If Not Me.IsColumnNull("DescrCompl_fa") Then
                 objFechaApurInfo.DescrCompl_fa = Me.DescrCompl_fa
             End If
 

@@ -710,17 +710,13 @@ Public MustInherit Class _FechaFiscal
             objFechaFiscalInfo.Status_Fef = Me.Status_Fef
             ' When the column is null, the info's Anexos_Fef is not assigned. The same applies
             ' to DataEncerramentoAtividade_Fef below.
-            If MyBase.IsColumnNull(ColumnNames.Anexos_Fef) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_Fef)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_Fef) Then
                 objFechaFiscalInfo.Anexos_Fef = Me.Anexos_Fef
             End If
             objFechaFiscalInfo.ContabilSocietario_fef = Me.ContabilSocietario_fef
             objFechaFiscalInfo.EncerramentoAtividade_fef = Me.EncerramentoAtividade_fef
             objFechaFiscalInfo.ApuracaoContabil_Fef = Me.ApuracaoContabil_Fef
-            If MyBase.IsColumnNull(ColumnNames.DataEncerramentoAtividade_Fef) Then
-                MyBase.SetColumnNull(ColumnNames.DataEncerramentoAtividade_Fef)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataEncerramentoAtividade_Fef) Then
                 objFechaFiscalInfo.DataEncerramentoAtividade_Fef = Me.DataEncerramentoAtividade_Fef
             End If
         End If

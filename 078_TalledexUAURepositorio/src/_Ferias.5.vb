@@ -383,9 +383,7 @@ Partial Public MustInherit Class _Ferias
 			' For nullable columns a null in the row is not copied. The returned field keeps its
 			' FeriasInfo default, so callers must test for null on the row side rather than trust
 			' that value.
-			If Me.IsColumnNull("QtdeFaltas_Fer") Then
-				Me.SetColumnNull("QtdeFaltas_Fer")
-			Else
+			If Not Me.IsColumnNull("QtdeFaltas_Fer") Then
 				objFeriasInfo.QtdeFaltas_Fer = Me.QtdeFaltas_Fer
 			End If
 			objFeriasInfo.FeriasDefinit_Fer = Me.FeriasDefinit_Fer
@@ -405,137 +403,87 @@ Partial Public MustInherit Class _Ferias
 			objFeriasInfo.NumCapRH_Fer = Me.NumCapRH_Fer
 			objFeriasInfo.DataAnoAq_Fer = Me.DataAnoAq_Fer
 			objFeriasInfo.Coletiva_Fer = Me.Coletiva_Fer
-			If Me.IsColumnNull("NumProc_Fer") Then
-				Me.SetColumnNull("NumProc_Fer")
-			Else
+			If Not Me.IsColumnNull("NumProc_Fer") Then
 				objFeriasInfo.NumProc_Fer = Me.NumProc_Fer
 			End If
 			objFeriasInfo.DescVerbaFixa_Fer = Me.DescVerbaFixa_Fer
 			objFeriasInfo.CalcDsrHxAdicNot_Fer = Me.CalcDsrHxAdicNot_Fer
 			objFeriasInfo.CalcSobPerAquisitivo_Fer = Me.CalcSobPerAquisitivo_Fer
-			If Me.IsColumnNull("EmpresaProc_Fer") Then
-				Me.SetColumnNull("EmpresaProc_Fer")
-			Else
+			If Not Me.IsColumnNull("EmpresaProc_Fer") Then
 				objFeriasInfo.EmpresaProc_Fer = Me.EmpresaProc_Fer
 			End If
-			If Me.IsColumnNull("ObraProc_Fer") Then
-				Me.SetColumnNull("ObraProc_Fer")
-			Else
+			If Not Me.IsColumnNull("ObraProc_Fer") Then
 				objFeriasInfo.ObraProc_Fer = Me.ObraProc_Fer
 			End If
-			If Me.IsColumnNull("ValTribFgtsD_Fer") Then
-				Me.SetColumnNull("ValTribFgtsD_Fer")
-			Else
+			If Not Me.IsColumnNull("ValTribFgtsD_Fer") Then
 				objFeriasInfo.ValTribFgtsD_Fer = Me.ValTribFgtsD_Fer
 			End If
-			If Me.IsColumnNull("ValFgtsD_Fer") Then
-				Me.SetColumnNull("ValFgtsD_Fer")
-			Else
+			If Not Me.IsColumnNull("ValFgtsD_Fer") Then
 				objFeriasInfo.ValFgtsD_Fer = Me.ValFgtsD_Fer
 			End If
 			objFeriasInfo.LicencaRemunerada_Fer = Me.LicencaRemunerada_Fer
-			If Me.IsColumnNull("CAP_Fer") Then
-				Me.SetColumnNull("CAP_Fer")
-			Else
+			If Not Me.IsColumnNull("CAP_Fer") Then
 				objFeriasInfo.CAP_Fer = Me.CAP_Fer
 			End If
-			If Me.IsColumnNull("ValTribIrrf_Fer") Then
-				Me.SetColumnNull("ValTribIrrf_Fer")
-			Else
+			If Not Me.IsColumnNull("ValTribIrrf_Fer") Then
 				objFeriasInfo.ValTribIrrf_Fer = Me.ValTribIrrf_Fer
 			End If
 			objFeriasInfo.AbonoAntesDepois_Fer = Me.AbonoAntesDepois_Fer
-			If Me.IsColumnNull("QtdeDiasAbono_Fer") Then
-				Me.SetColumnNull("QtdeDiasAbono_Fer")
-			Else
+			If Not Me.IsColumnNull("QtdeDiasAbono_Fer") Then
 				objFeriasInfo.QtdeDiasAbono_Fer = Me.QtdeDiasAbono_Fer
 			End If
 			objFeriasInfo.AvosInteiroFracionado_Fer = Me.AvosInteiroFracionado_Fer
 			objFeriasInfo.FeriasConvencao_Fer = Me.FeriasConvencao_Fer
-			If Me.IsColumnNull("DataIniFerias_Fer") Then
-				Me.SetColumnNull("DataIniFerias_Fer")
-			Else
+			If Not Me.IsColumnNull("DataIniFerias_Fer") Then
 				objFeriasInfo.DataIniFerias_Fer = Me.DataIniFerias_Fer
 			End If
-			If Me.IsColumnNull("DataFimFerias_Fer") Then
-				Me.SetColumnNull("DataFimFerias_Fer")
-			Else
+			If Not Me.IsColumnNull("DataFimFerias_Fer") Then
 				objFeriasInfo.DataFimFerias_Fer = Me.DataFimFerias_Fer
 			End If
-			If Me.IsColumnNull("CodCargo_Fer") Then
-				Me.SetColumnNull("CodCargo_Fer")
-			Else
+			If Not Me.IsColumnNull("CodCargo_Fer") Then
 				objFeriasInfo.CodCargo_Fer = Me.CodCargo_Fer
 			End If
-			If Me.IsColumnNull("NumFunc_Fer") Then
-				Me.SetColumnNull("NumFunc_Fer")
-			Else
+			If Not Me.IsColumnNull("NumFunc_Fer") Then
 				objFeriasInfo.NumFunc_Fer = Me.NumFunc_Fer
 			End If
-			If Me.IsColumnNull("CodDep_Fer") Then
-				Me.SetColumnNull("CodDep_Fer")
-			Else
+			If Not Me.IsColumnNull("CodDep_Fer") Then
 				objFeriasInfo.CodDep_Fer = Me.CodDep_Fer
 			End If
-			If Me.IsColumnNull("MediasHoraExtraSeparada_Fer") Then
-				Me.SetColumnNull("MediasHoraExtraSeparada_Fer")
-			Else
+			If Not Me.IsColumnNull("MediasHoraExtraSeparada_Fer") Then
 				objFeriasInfo.MediasHoraExtraSeparada_Fer = Me.MediasHoraExtraSeparada_Fer
 			End If
-			If Me.IsColumnNull("Observacao_Fer") Then
-				Me.SetColumnNull("Observacao_Fer")
-			Else
+			If Not Me.IsColumnNull("Observacao_Fer") Then
 				objFeriasInfo.Observacao_Fer = Me.Observacao_Fer
 			End If
-			If Me.IsColumnNull("QtdeDiasLicRemunerada_Fer") Then
-				Me.SetColumnNull("QtdeDiasLicRemunerada_Fer")
-			Else
+			If Not Me.IsColumnNull("QtdeDiasLicRemunerada_Fer") Then
 				objFeriasInfo.QtdeDiasLicRemunerada_Fer = Me.QtdeDiasLicRemunerada_Fer
 			End If
-			If Me.IsColumnNull("QtdeDiasNConsiderados_fer") Then
-				Me.SetColumnNull("QtdeDiasNConsiderados_fer")
-			Else
+			If Not Me.IsColumnNull("QtdeDiasNConsiderados_fer") Then
 				objFeriasInfo.QtdeDiasNConsiderados_fer = Me.QtdeDiasNConsiderados_fer
 			End If
-			If Me.IsColumnNull("AbonoDasFaltas_fer") Then
-				Me.SetColumnNull("AbonoDasFaltas_fer")
-			Else
+			If Not Me.IsColumnNull("AbonoDasFaltas_fer") Then
 				objFeriasInfo.AbonoDasFaltas_fer = Me.AbonoDasFaltas_fer
 			End If
-			If Me.IsColumnNull("DobroParcial_fer") Then
-				Me.SetColumnNull("DobroParcial_fer")
-			Else
+			If Not Me.IsColumnNull("DobroParcial_fer") Then
 				objFeriasInfo.DobroParcial_fer = Me.DobroParcial_fer
 			End If
 			objFeriasInfo.CalculoUmTerco_Fer = Me.CalculoUmTerco_Fer
-			If Me.IsColumnNull("NumFerSemUmTerco_Fer") Then
-				Me.SetColumnNull("NumFerSemUmTerco_Fer")
-			Else
+			If Not Me.IsColumnNull("NumFerSemUmTerco_Fer") Then
 				objFeriasInfo.NumFerSemUmTerco_Fer = Me.NumFerSemUmTerco_Fer
 			End If
-			If Me.IsColumnNull("RemuneracaoUmTerco_Fer") Then
-				Me.SetColumnNull("RemuneracaoUmTerco_Fer")
-			Else
+			If Not Me.IsColumnNull("RemuneracaoUmTerco_Fer") Then
 				objFeriasInfo.RemuneracaoUmTerco_Fer = Me.RemuneracaoUmTerco_Fer
 			End If
-			If Me.IsColumnNull("BaseBrutaIRRF_Fer") Then
-				Me.SetColumnNull("BaseBrutaIRRF_Fer")
-			Else
+			If Not Me.IsColumnNull("BaseBrutaIRRF_Fer") Then
 				objFeriasInfo.BaseBrutaIRRF_Fer = Me.BaseBrutaIRRF_Fer
 			End If
-			If Me.IsColumnNull("VlrDedIRRFPensao_Fer") Then
-				Me.SetColumnNull("VlrDedIRRFPensao_Fer")
-			Else
+			If Not Me.IsColumnNull("VlrDedIRRFPensao_Fer") Then
 				objFeriasInfo.VlrDedIRRFPensao_Fer = Me.VlrDedIRRFPensao_Fer
 			End If
-			If Me.IsColumnNull("VlrDedIRRFDependente_Fer") Then
-				Me.SetColumnNull("VlrDedIRRFDependente_Fer")
-			Else
+			If Not Me.IsColumnNull("VlrDedIRRFDependente_Fer") Then
 				objFeriasInfo.VlrDedIRRFDependente_Fer = Me.VlrDedIRRFDependente_Fer
 			End If
-			If Me.IsColumnNull("IndicaCalculoIRRF_Fer") Then
-				Me.SetColumnNull("IndicaCalculoIRRF_Fer")
-			Else
+			If Not Me.IsColumnNull("IndicaCalculoIRRF_Fer") Then
 				objFeriasInfo.IndicaCalculoIRRF_Fer = Me.IndicaCalculoIRRF_Fer
 			End If
 			objFeriasInfo.DataPrevistaPgto_Fer = Me.DataPrevistaPgto_Fer

@@ -1985,38 +1985,22 @@ Public MustInherit Class _FichaFunc
             ' Only Anexos_FFunc, Descricao_FFunc, DataTermOcorr_FFunc and Observacao_FFunc are
             ' null-checked. For a null one, the Info field keeps its default and the typed getter
             ' is not read. The other fields are read directly.
-            If MyBase.IsColumnNull("Anexos_FFunc") Then
-
-                MyBase.SetColumnNull("Anexos_FFunc")
-
-            Else
+            If Not MyBase.IsColumnNull("Anexos_FFunc") Then
 
                 objFichaFuncInfo.Anexos_FFunc = Anexos_FFunc
 
             End If
-            If MyBase.IsColumnNull("Descricao_FFunc") Then
-
-                MyBase.SetColumnNull("Descricao_FFunc")
-
-            Else
+            If Not MyBase.IsColumnNull("Descricao_FFunc") Then
 
                 objFichaFuncInfo.Descricao_FFunc = Descricao_FFunc
 
             End If
-            If MyBase.IsColumnNull("DataTermOcorr_FFunc") Then
-
-                MyBase.SetColumnNull("DataTermOcorr_FFunc")
-
-            Else
+            If Not MyBase.IsColumnNull("DataTermOcorr_FFunc") Then
 
                 objFichaFuncInfo.DataTermOcorr_FFunc = DataTermOcorr_FFunc
 
             End If
-            If MyBase.IsColumnNull("Observacao_FFunc") Then
-
-                MyBase.SetColumnNull("Observacao_FFunc")
-
-            Else
+            If Not MyBase.IsColumnNull("Observacao_FFunc") Then
 
                 objFichaFuncInfo.Observacao_FFunc = Observacao_FFunc
 

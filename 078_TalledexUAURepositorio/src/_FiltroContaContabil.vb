@@ -1386,15 +1386,11 @@ Public MustInherit Class _FiltroContaContabil
 
 			' A null column is not copied, so the matching Info field is left unset rather
 			' than given a default value.
-			If MyBase.IsColumnNull(ColumnNames.ContaFinal_plc) Then
-				MyBase.SetColumnNull(ColumnNames.ContaFinal_plc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ContaFinal_plc) Then
 				objFiltroContaContabilInfo.ContaFinal_plc = Me.ContaFinal_plc
 			End If
 			objFiltroContaContabilInfo.UtilizarFiltro_fcc = Me.UtilizarFiltro_fcc
-			If MyBase.IsColumnNull(ColumnNames.DescricaoFiltro_fcc) Then
-				MyBase.SetColumnNull(ColumnNames.DescricaoFiltro_fcc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DescricaoFiltro_fcc) Then
 				objFiltroContaContabilInfo.DescricaoFiltro_fcc = Me.DescricaoFiltro_fcc
 			End If
 

@@ -3059,60 +3059,42 @@ Public MustInherit Class _FinanciamentoEtapa
 			entitydataRetorno.TxJuros_FinEt = Me.TxJuros_FinEt
 			' The value is copied only when the column holds one. A NULL column leaves the Info
 			' property at its default.
-			If MyBase.IsColumnNull("TxJurosAno_FinEt") Then
-				MyBase.SetColumnNull("TxJurosAno_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("TxJurosAno_FinEt") Then
 				entitydataRetorno.TxJurosAno_FinEt = Me.TxJurosAno_FinEt
 			End If
 
 			entitydataRetorno.Tipo_FinEt = Me.Tipo_FinEt
-			If MyBase.IsColumnNull("ValorPrincipal_FinEt") Then
-				MyBase.SetColumnNull("ValorPrincipal_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("ValorPrincipal_FinEt") Then
 				entitydataRetorno.ValorPrincipal_FinEt = Me.ValorPrincipal_FinEt
 			End If
 
 			entitydataRetorno.PorcExec_FinEt = Me.PorcExec_FinEt
-			If MyBase.IsColumnNull("PorcFin_FinEt") Then
-				MyBase.SetColumnNull("PorcFin_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("PorcFin_FinEt") Then
 				entitydataRetorno.PorcFin_FinEt = Me.PorcFin_FinEt
 			End If
 
 			entitydataRetorno.NumCatFin_FinEt = Me.NumCatFin_FinEt
-			If MyBase.IsColumnNull("NumCatTAC_FinEt") Then
-				MyBase.SetColumnNull("NumCatTAC_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("NumCatTAC_FinEt") Then
 				entitydataRetorno.NumCatTAC_FinEt = Me.NumCatTAC_FinEt
 			End If
 
-			If MyBase.IsColumnNull("NumCatJuros_FinEt") Then
-				MyBase.SetColumnNull("NumCatJuros_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("NumCatJuros_FinEt") Then
 				entitydataRetorno.NumCatJuros_FinEt = Me.NumCatJuros_FinEt
 			End If
 
-			If MyBase.IsColumnNull("NumCatFinPgto_FinEt") Then
-				MyBase.SetColumnNull("NumCatFinPgto_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("NumCatFinPgto_FinEt") Then
 				entitydataRetorno.NumCatFinPgto_FinEt = Me.NumCatFinPgto_FinEt
 			End If
 
-			If MyBase.IsColumnNull("NumMven_FinEt") Then
-				MyBase.SetColumnNull("NumMven_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("NumMven_FinEt") Then
 				entitydataRetorno.NumMven_FinEt = Me.NumMven_FinEt
 			End If
 
-			If MyBase.IsColumnNull("DataPgtoFin_FinEt") Then
-				MyBase.SetColumnNull("DataPgtoFin_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("DataPgtoFin_FinEt") Then
 				entitydataRetorno.DataPgtoFin_FinEt = Me.DataPgtoFin_FinEt
 			End If
 
-			If MyBase.IsColumnNull("NumParcPgtoFin_FinEt") Then
-				MyBase.SetColumnNull("NumParcPgtoFin_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("NumParcPgtoFin_FinEt") Then
 				entitydataRetorno.NumParcPgtoFin_FinEt = Me.NumParcPgtoFin_FinEt
 			End If
 
@@ -3120,15 +3102,11 @@ Public MustInherit Class _FinanciamentoEtapa
 			entitydataRetorno.ValorTAC_FinEt = Me.ValorTAC_FinEt
 			entitydataRetorno.UsrCad_FinEt = Me.UsrCad_FinEt
 			entitydataRetorno.DataCad_FinEt = Me.DataCad_FinEt
-			If MyBase.IsColumnNull("UsrAlt_FinEt") Then
-				MyBase.SetColumnNull("UsrAlt_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("UsrAlt_FinEt") Then
 				entitydataRetorno.UsrAlt_FinEt = Me.UsrAlt_FinEt
 			End If
 
-			If MyBase.IsColumnNull("DataAlt_FinEt") Then
-				MyBase.SetColumnNull("DataAlt_FinEt")
-			Else
+			If Not MyBase.IsColumnNull("DataAlt_FinEt") Then
 				entitydataRetorno.DataAlt_FinEt = Me.DataAlt_FinEt
 			End If
 

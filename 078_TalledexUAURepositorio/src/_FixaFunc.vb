@@ -1647,45 +1647,31 @@ Public MustInherit Class _FixaFunc
             obj.CodProvDesc_FF = Me.CodProvDesc_FF
 
             ' A null column is left unset on the returned object instead of being copied.
-            If MyBase.IsColumnNull("Qtde_FF") Then
-                MyBase.SetColumnNull("Qtde_FF")
-            Else
+            If Not MyBase.IsColumnNull("Qtde_FF") Then
                 obj.Qtde_FF = Me.Qtde_FF
             End If
 
-            If MyBase.IsColumnNull("Valor_FF") Then
-                MyBase.SetColumnNull("Valor_FF")
-            Else
+            If Not MyBase.IsColumnNull("Valor_FF") Then
                 obj.Valor_FF = Me.Valor_FF
             End If
 
-            If MyBase.IsColumnNull("UsrAlt_FF") Then
-                MyBase.SetColumnNull("UsrAlt_FF")
-            Else
+            If Not MyBase.IsColumnNull("UsrAlt_FF") Then
                 obj.UsrAlt_FF = Me.UsrAlt_FF
             End If
 
-            If MyBase.IsColumnNull("DataAlt_FF") Then
-                MyBase.SetColumnNull("DataAlt_FF")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_FF") Then
                 obj.DataAlt_FF = Me.DataAlt_FF
             End If
 
-            If MyBase.IsColumnNull("Anexos_FF") Then
-                MyBase.SetColumnNull("Anexos_FF")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_FF") Then
                 obj.Anexos_FF = Me.Anexos_FF
             End If
 
-            If MyBase.IsColumnNull("QtdeReal_FF") Then
-                MyBase.SetColumnNull("QtdeReal_FF")
-            Else
+            If Not MyBase.IsColumnNull("QtdeReal_FF") Then
                 obj.QtdeReal_FF = Me.QtdeReal_FF
             End If
 
-            If MyBase.IsColumnNull("ParametroQtde_FF") Then
-                MyBase.SetColumnNull("ParametroQtde_FF")
-            Else
+            If Not MyBase.IsColumnNull("ParametroQtde_FF") Then
                 obj.ParametroQtde_FF = Me.ParametroQtde_FF
             End If
 

@@ -1173,14 +1173,10 @@ Public MustInherit Class _FluxoCxEstCategMovFin
             objFluxoCxEstCategMovFinInfo.Item_fcc = Me.Item_fcc
             ' Null UsrCad_fcc and DataCad_fcc columns are not copied, so those members keep
             ' their defaults in the returned object.
-            If Me.IsColumnNull(ColumnNames.UsrCad_fcc) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_fcc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_fcc) Then
                 objFluxoCxEstCategMovFinInfo.UsrCad_fcc = Me.UsrCad_fcc
             End If
-            If Me.IsColumnNull(ColumnNames.DataCad_fcc) Then
-                Me.SetColumnNull(ColumnNames.DataCad_fcc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCad_fcc) Then
                 objFluxoCxEstCategMovFinInfo.DataCad_fcc = Me.DataCad_fcc
             End If
             objFluxoCxEstCategMovFinInfo.Ordem_fcc = Me.Ordem_fcc

@@ -2057,28 +2057,20 @@ Public MustInherit Class _FluxoCxEstrutura
 			objFluxoCxEstruturaInfo.Tipo_Fce = Me.Tipo_Fce
 			' For the nullable columns the Info property is left unset when the column is null, so
 			' the Info keeps its own default instead of reading a null through the typed getter.
-			If IsColumnNull(ColumnNames.Formula_Fce) Then
-    			SetColumnNull(ColumnNames.Formula_Fce)
-			Else
+			If Not IsColumnNull(ColumnNames.Formula_Fce) Then
 				objFluxoCxEstruturaInfo.Formula_Fce = Me.Formula_Fce
 			End If
 			objFluxoCxEstruturaInfo.Fator_Fce = Me.Fator_Fce
 			objFluxoCxEstruturaInfo.UsrCad = Me.UsrCad
 			objFluxoCxEstruturaInfo.DataCad_Fce = Me.DataCad_Fce
-			If IsColumnNull(ColumnNames.UsrAlt_Fce) Then
-    			SetColumnNull(ColumnNames.UsrAlt_Fce)
-			Else
+			If Not IsColumnNull(ColumnNames.UsrAlt_Fce) Then
 				objFluxoCxEstruturaInfo.UsrAlt_Fce = Me.UsrAlt_Fce
 			End If
-			If IsColumnNull(ColumnNames.DataAlt_Fce) Then
-    			SetColumnNull(ColumnNames.DataAlt_Fce)
-			Else
+			If Not IsColumnNull(ColumnNames.DataAlt_Fce) Then
 				objFluxoCxEstruturaInfo.DataAlt_Fce = Me.DataAlt_Fce
 			End If
 			objFluxoCxEstruturaInfo.Visivel_Fce = Me.Visivel_Fce
-			If IsColumnNull(ColumnNames.Anexos) Then
-    			SetColumnNull(ColumnNames.Anexos)
-			Else
+			If Not IsColumnNull(ColumnNames.Anexos) Then
 				objFluxoCxEstruturaInfo.Anexos = Me.Anexos
 			End If
 			objFluxoCxEstruturaInfo.TipoEst_Fce = Me.TipoEst_Fce

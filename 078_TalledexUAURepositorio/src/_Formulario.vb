@@ -1397,19 +1397,13 @@ cmd.CommandText = String.Format( "INSERT INTO [{0}] ({1}) VALUES ({2})  ", Me.Qu
 
 	' For a null column, the matching member of the returned object is left unassigned rather
 	' than set from the row.
-	If Me.IsColumnNull(ColumnNames.DataAlt_Form) Then
-		Me.SetColumnNull(ColumnNames.DataAlt_Form)
-	Else
+	If Not Me.IsColumnNull(ColumnNames.DataAlt_Form) Then
 		objFormularioInfo.DataAlt_Form = DataAlt_Form
 	End If 
-	If Me.IsColumnNull(ColumnNames.UsrAlt_Form) Then
-		Me.SetColumnNull(ColumnNames.UsrAlt_Form)
-	Else
+	If Not Me.IsColumnNull(ColumnNames.UsrAlt_Form) Then
 		objFormularioInfo.UsrAlt_Form = UsrAlt_Form
 	End If 
-	If Me.IsColumnNull(ColumnNames.Anexos_Form) Then
-		Me.SetColumnNull(ColumnNames.Anexos_Form)
-	Else
+	If Not Me.IsColumnNull(ColumnNames.Anexos_Form) Then
 		objFormularioInfo.Anexos_Form = Anexos_Form
 	End If 
 			objFormularioInfo.AtInat_form = AtInat_form

@@ -2001,48 +2001,32 @@ End Class
 			objFuncaoInfo.Num_Func = Num_Func
 			objFuncaoInfo.Descricao_Func = Descricao_Func
 			' When a column is NULL, the matching info property is not assigned.
-			If MyBase.IsColumnNull(ColumnNames.CodCbo_Func) Then
-				MyBase.SetColumnNull(ColumnNames.CodCbo_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodCbo_Func) Then
 				objFuncaoInfo.CodCbo_Func = CodCbo_Func
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CodIRRF_Func) Then
-				MyBase.SetColumnNull(ColumnNames.CodIRRF_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodIRRF_Func) Then
 				objFuncaoInfo.CodIRRF_Func = CodIRRF_Func
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Gerencia_Func) Then
-				MyBase.SetColumnNull(ColumnNames.Gerencia_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Gerencia_Func) Then
 				objFuncaoInfo.Gerencia_Func = Gerencia_Func
 			End If
-			If MyBase.IsColumnNull(ColumnNames.PorcSat_Func) Then
-				MyBase.SetColumnNull(ColumnNames.PorcSat_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.PorcSat_Func) Then
 				objFuncaoInfo.PorcSat_Func = PorcSat_Func
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Anexos_Func) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_Func) Then
 				objFuncaoInfo.Anexos_Func = Anexos_Func
 			End If
-			If MyBase.IsColumnNull(ColumnNames.SalBase_Func) Then
-				MyBase.SetColumnNull(ColumnNames.SalBase_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.SalBase_Func) Then
 				objFuncaoInfo.SalBase_Func = SalBase_Func
 			End If
 			' Required fields are read without a null check, matching the not-null rule in
 			' ValidaDadosNotNull.
 			objFuncaoInfo.UsrCad_Func = UsrCad_Func
 			objFuncaoInfo.DataCad_Func = DataCad_Func
-			If MyBase.IsColumnNull(ColumnNames.UsrAlt_Func) Then
-				MyBase.SetColumnNull(ColumnNames.UsrAlt_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_Func) Then
 				objFuncaoInfo.UsrAlt_Func = UsrAlt_Func
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataAlt_Func) Then
-				MyBase.SetColumnNull(ColumnNames.DataAlt_Func)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataAlt_Func) Then
 				objFuncaoInfo.DataAlt_Func = DataAlt_Func
 			End If
 			objFuncaoInfo.AtInat_Func = AtInat_Func

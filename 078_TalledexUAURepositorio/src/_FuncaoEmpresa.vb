@@ -1258,35 +1258,23 @@ Public MustInherit Class _FuncaoEmpresa
     	objFuncaoEmpresaInfo.DataInicio_FunEmp = Me.DataInicio_FunEmp
 			' A NULL column leaves the matching info property unassigned, so the caller sees that
 			' property's default rather than a value.
-			If Me.IsColumnNull(ColumnNames.DataTermino_FunEmp) Then
-			Me.SetColumnNull(ColumnNames.DataTermino_FunEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataTermino_FunEmp) Then
     	objFuncaoEmpresaInfo.DataTermino_FunEmp = Me.DataTermino_FunEmp
 			End If
     	objFuncaoEmpresaInfo.AtInat_FunEmp = Me.AtInat_FunEmp
-			If Me.IsColumnNull(ColumnNames.DataAlt_FunEmp) Then
-			Me.SetColumnNull(ColumnNames.DataAlt_FunEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_FunEmp) Then
     	objFuncaoEmpresaInfo.DataAlt_FunEmp = Me.DataAlt_FunEmp
 			End If
-			If Me.IsColumnNull(ColumnNames.UsrAlt_FunEmp) Then
-			Me.SetColumnNull(ColumnNames.UsrAlt_FunEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAlt_FunEmp) Then
     	objFuncaoEmpresaInfo.UsrAlt_FunEmp = Me.UsrAlt_FunEmp
 			End If
-			If Me.IsColumnNull(ColumnNames.Anexos_FunEmp) Then
-			Me.SetColumnNull(ColumnNames.Anexos_FunEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_FunEmp) Then
     	objFuncaoEmpresaInfo.Anexos_FunEmp = Me.Anexos_FunEmp
 			End If
-			If Me.IsColumnNull(ColumnNames.Descricao_FunEmp) Then
-			Me.SetColumnNull(ColumnNames.Descricao_FunEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Descricao_FunEmp) Then
     	objFuncaoEmpresaInfo.Descricao_FunEmp = Me.Descricao_FunEmp
 			End If
-			If Me.IsColumnNull(ColumnNames.CodCbo_FunEmp) Then
-			Me.SetColumnNull(ColumnNames.CodCbo_FunEmp)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodCbo_FunEmp) Then
     	objFuncaoEmpresaInfo.CodCbo_FunEmp = Me.CodCbo_FunEmp
 			End If
 		End If    	

@@ -3511,14 +3511,10 @@ Public MustInherit Class _GestaoFinImobParcelaCriada
 
             retorno.TipoInativacao_gfpc = Me.TipoInativacao_gfpc
             ' A NULL deactivation column is left unset on the returned info instead of copied.
-            If Me.IsColumnNull("UsrInativacao_gfpc") Then
-                Me.SetColumnNull("UsrInativacao_gfpc")
-            Else
+            If Not Me.IsColumnNull("UsrInativacao_gfpc") Then
                 retorno.UsrInativacao_gfpc = Me.UsrInativacao_gfpc
             End If
-            If Me.IsColumnNull("DataInativacao_gfpc") Then
-                Me.SetColumnNull("DataInativacao_gfpc")
-            Else
+            If Not Me.IsColumnNull("DataInativacao_gfpc") Then
                 retorno.DataInativacao_gfpc = Me.DataInativacao_gfpc
             End If
 

@@ -193,9 +193,7 @@ Partial Public Class _GraficoParametro
             info.Descr_gfp = Me.Descr_gfp
 
             ' When ValorDef_gfp is null, info.ValorDef_gfp keeps its default value.
-            If Me.IsColumnNull(ColumnNames.ValorDef_gfp) Then
-                Me.SetColumnNull(ColumnNames.ValorDef_gfp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ValorDef_gfp) Then
                 info.ValorDef_gfp = Me.ValorDef_gfp
             End If
 

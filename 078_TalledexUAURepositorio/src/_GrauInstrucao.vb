@@ -1109,9 +1109,7 @@ Public Function GetInfoData() As GrauInstrucaoInfo
     
         ' When the description is null, the returned object's Descricao_grau is left at its
         ' default.
-        If MyBase.IsColumnNull("Descricao_grau") Then
-            MyBase.SetColumnNull("Descricao_grau")
-        Else
+        If Not MyBase.IsColumnNull("Descricao_grau") Then
             objGrauInstrucaoInfo.Descricao_grau = Me.Descricao_grau
         End If
     

@@ -527,15 +527,11 @@ Public MustInherit Class _GrpProg
 
             ' When the column is NULL, the info's field is left unassigned rather than given a
             ' value.
-            If IsColumnNull(ColumnNames.UsrCad_gp) Then
-                MyBase.SetColumnNull(ColumnNames.UsrCad_gp)
-            Else
+            If Not IsColumnNull(ColumnNames.UsrCad_gp) Then
                 objGrpProgInfo.UsrCad_gp = Me.UsrCad_gp
             End If
 
-            If IsColumnNull(ColumnNames.DataCad_gp) Then
-                MyBase.SetColumnNull(ColumnNames.DataCad_gp)
-            Else
+            If Not IsColumnNull(ColumnNames.DataCad_gp) Then
                 objGrpProgInfo.DataCad_gp = Me.DataCad_gp
             End If
 

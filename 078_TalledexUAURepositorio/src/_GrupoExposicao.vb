@@ -1420,15 +1420,11 @@ Public MustInherit Class _GrupoExposicao
             objGrupoExposicaoInfo.Descricao_gExp = Me.Descricao_gExp
             ' A null ObsCompl_gExp or Anexo_gExp is not copied, so the info object keeps its own
             ' default for that column.
-            If (Me.IsColumnNull(_GrupoExposicao.ColumnNames.ObsCompl_gExp)) Then
-                MyBase.SetColumnNull(_GrupoExposicao.ColumnNames.ObsCompl_gExp)
-            Else
+            If Not Me.IsColumnNull(_GrupoExposicao.ColumnNames.ObsCompl_gExp) Then
                 objGrupoExposicaoInfo.ObsCompl_gExp = Me.ObsCompl_gExp
             End If
             objGrupoExposicaoInfo.AtivoInativo_gExp = Me.AtivoInativo_gExp
-            If (Me.IsColumnNull(_GrupoExposicao.ColumnNames.Anexo_gExp)) Then
-                MyBase.SetColumnNull(_GrupoExposicao.ColumnNames.Anexo_gExp)
-            Else
+            If Not Me.IsColumnNull(_GrupoExposicao.ColumnNames.Anexo_gExp) Then
                 objGrupoExposicaoInfo.Anexo_gExp = Me.Anexo_gExp
             End If
             objGrupoExposicaoInfo.UsrAlt_gExp = Me.UsrAlt_gExp

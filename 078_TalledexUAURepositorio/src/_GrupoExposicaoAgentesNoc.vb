@@ -1233,84 +1233,52 @@ Public MustInherit Class _GrupoExposicaoAgentesNoc
             info.TipoAgenteNoc_gExpAg = Me.TipoAgenteNoc_gExpAg
             ' A null column is not copied, so the matching info property keeps the value a new
             ' info starts with.
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.DescrAgenteNoc_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.DescrAgenteNoc_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.DescrAgenteNoc_gExpAg) Then
                 info.DescrAgenteNoc_gExpAg = Me.DescrAgenteNoc_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.TipoAvaliacao_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.TipoAvaliacao_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.TipoAvaliacao_gExpAg) Then
                 info.TipoAvaliacao_gExpAg = Me.TipoAvaliacao_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.IntConcDose_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.IntConcDose_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.IntConcDose_gExpAg) Then
                 info.IntConcDose_gExpAg = Me.IntConcDose_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.LimiteTolerancia_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.LimiteTolerancia_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.LimiteTolerancia_gExpAg) Then
                 info.LimiteTolerancia_gExpAg = Me.LimiteTolerancia_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UnidadeMedida_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UnidadeMedida_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UnidadeMedida_gExpAg) Then
                 info.UnidadeMedida_gExpAg = Me.UnidadeMedida_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.TecnicaMedicao_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.TecnicaMedicao_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.TecnicaMedicao_gExpAg) Then
                 info.TecnicaMedicao_gExpAg = Me.TecnicaMedicao_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UtilizaEPC_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UtilizaEPC_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UtilizaEPC_gExpAg) Then
                 info.UtilizaEPC_gExpAg = Me.UtilizaEPC_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.EficaciaEPC_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.EficaciaEPC_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.EficaciaEPC_gExpAg) Then
                 info.EficaciaEPC_gExpAg = Me.EficaciaEPC_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UtilizaEPI_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UtilizaEPI_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UtilizaEPI_gExpAg) Then
                 info.UtilizaEPI_gExpAg = Me.UtilizaEPI_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.EficaciaEPI_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.EficaciaEPI_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.EficaciaEPI_gExpAg) Then
                 info.EficaciaEPI_gExpAg = Me.EficaciaEPI_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.MedProtecao_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.MedProtecao_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.MedProtecao_gExpAg) Then
                 info.MedProtecao_gExpAg = Me.MedProtecao_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.CondFuncionamento_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.CondFuncionamento_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.CondFuncionamento_gExpAg) Then
                 info.CondFuncionamento_gExpAg = Me.CondFuncionamento_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UsoIninterrupto_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UsoIninterrupto_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.UsoIninterrupto_gExpAg) Then
                 info.UsoIninterrupto_gExpAg = Me.UsoIninterrupto_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.PrazoValidade_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.PrazoValidade_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.PrazoValidade_gExpAg) Then
                 info.PrazoValidade_gExpAg = Me.PrazoValidade_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.PeriodicidadeTroca_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.PeriodicidadeTroca_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.PeriodicidadeTroca_gExpAg) Then
                 info.PeriodicidadeTroca_gExpAg = Me.PeriodicidadeTroca_gExpAg
             End If
-            If MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.Higienizacao_gExpAg) Then
-                MyBase.SetColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.Higienizacao_gExpAg)
-            Else
+            If Not MyBase.IsColumnNull(_GrupoExposicaoAgentesNoc.ColumnNames.Higienizacao_gExpAg) Then
                 info.Higienizacao_gExpAg = Me.Higienizacao_gExpAg
             End If
             info.UsrAlt_gExpAg = Me.UsrAlt_gExpAg

@@ -1521,26 +1521,18 @@ Public Sub Alter(byval objGruposDeEmpresaInfo As GruposDeEmpresaInfo)
         If not(Me.DefaultView.EOF) AndAlso not(Me.DefaultView.BOF) Then
             objInfo.Codigo_cger = Codigo_cger
             objInfo.Desc_cger = Desc_cger
-            If Me.IsColumnNull("Anexos_cger") Then
-                MyBase.SetColumnNull("Anexos_cger")
-            Else
+            If Not Me.IsColumnNull("Anexos_cger") Then
                 objInfo.Anexos_cger = Anexos_cger
             End If
-            If Me.IsColumnNull("AtInat_cger") Then
-                MyBase.SetColumnNull("AtInat_cger")
-            Else
+            If Not Me.IsColumnNull("AtInat_cger") Then
                 objInfo.AtInat_cger = AtInat_cger
             End If
             objInfo.UsrCad_cger = UsrCad_cger
             objInfo.DataCad_cger = DataCad_cger
-            If Me.IsColumnNull("UsrAlt_cger") Then
-                MyBase.SetColumnNull("UsrAlt_cger")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_cger") Then
                 objInfo.UsrAlt_cger = UsrAlt_cger
             End If
-            If Me.IsColumnNull("DataAlt_cger") Then
-                MyBase.SetColumnNull("DataAlt_cger")
-            Else
+            If Not Me.IsColumnNull("DataAlt_cger") Then
                 objInfo.DataAlt_cger = DataAlt_cger
             End If
 

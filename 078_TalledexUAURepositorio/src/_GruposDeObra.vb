@@ -1578,14 +1578,10 @@ Public MustInherit Class _GruposDeObra
                 
                 ' For the nullable columns, the info field is assigned only when the column holds
                 ' a value; otherwise it keeps its default.
-                If MyBase.IsColumnNull("Anexos_Cger") Then
-                    MyBase.SetColumnNull("Anexos_Cger")
-                Else
+                If Not MyBase.IsColumnNull("Anexos_Cger") Then
                     info.Anexos_Cger = Me.Anexos_Cger
                 End If
-                If MyBase.IsColumnNull("AtInat_cger") Then
-                    MyBase.SetColumnNull("AtInat_cger")
-                Else
+                If Not MyBase.IsColumnNull("AtInat_cger") Then
                     info.AtInat_cger = Me.AtInat_cger
                 End If
                 
@@ -1593,14 +1589,10 @@ Public MustInherit Class _GruposDeObra
                 
                 info.DataCad_cger = Me.DataCad_cger
                 
-                If MyBase.IsColumnNull("UsrAlt_cger") Then
-                    MyBase.SetColumnNull("UsrAlt_cger")
-                Else
+                If Not MyBase.IsColumnNull("UsrAlt_cger") Then
                     info.UsrAlt_cger = Me.UsrAlt_cger
                 End If
-                If MyBase.IsColumnNull("DataAlt_cger") Then
-                    MyBase.SetColumnNull("DataAlt_cger")
-                Else
+                If Not MyBase.IsColumnNull("DataAlt_cger") Then
                     info.DataAlt_cger = Me.DataAlt_cger
                 End If
     

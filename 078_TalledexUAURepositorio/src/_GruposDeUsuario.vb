@@ -1063,19 +1063,13 @@ Public Function GetInfoData() As GruposDeUsuarioInfo
         objGruposDeUsuarioInfo.Descr_cad = Me.Descr_cad
         ' For a null column nothing is copied, so the info keeps its own default for that
         ' field.
-        If MyBase.IsColumnNull(ColumnNames.Anexos_cad) Then
-            MyBase.SetColumnNull(ColumnNames.Anexos_cad) 
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Anexos_cad) Then
             objGruposDeUsuarioInfo.Anexos_cad = Me.Anexos_cad
         End If
-        If MyBase.IsColumnNull(ColumnNames.UsrAlt_Cad) Then
-            MyBase.SetColumnNull(ColumnNames.UsrAlt_Cad) 
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_Cad) Then
             objGruposDeUsuarioInfo.UsrAlt_Cad = Me.UsrAlt_Cad
         End If
-        If MyBase.IsColumnNull(ColumnNames.DataAlt_Cad) Then
-            MyBase.SetColumnNull(ColumnNames.DataAlt_Cad) 
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.DataAlt_Cad) Then
             objGruposDeUsuarioInfo.DataAlt_Cad = Me.DataAlt_Cad
         End If
     End If

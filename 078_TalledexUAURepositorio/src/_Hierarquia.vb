@@ -1454,9 +1454,7 @@ Public MustInherit Class _Hierarquia
 			objHierarquia.DataCad_hrq = Me.DataCad_hrq
 			objHierarquia.UsrCad_hrq = Me.UsrCad_hrq
 			' A null Anexos_hrq leaves the Info field at its default instead of being read.
-			If (MyBase.IsColumnNull("Anexos_hrq")) Then
-				MyBase.SetColumnNull("Anexos_hrq")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_hrq") Then
 				objHierarquia.Anexos_hrq = Me.Anexos_hrq
 			End If
 			objHierarquia.ComCaptador_hrq = Me.ComCaptador_hrq

@@ -561,19 +561,13 @@ Public MustInherit Class _HierarquiaIntegrante
 			HierarquiaIntegranteInfo.CodPes_hqi = CodPes_hqi
 			' A null super column is left unset on the returned Info, so the caller can tell a
 			' null apart from a stored zero or empty string.
-			If MyBase.IsColumnNull(ColumnNames.CodHrqSuper_hqi) Then
-				MyBase.SetColumnNull(ColumnNames.CodHrqSuper_hqi)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodHrqSuper_hqi) Then
 				HierarquiaIntegranteInfo.CodHrqSuper_hqi = CodHrqSuper_hqi
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CodCargoSuper_hqi) Then
-				MyBase.SetColumnNull(ColumnNames.CodCargoSuper_hqi)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodCargoSuper_hqi) Then
 			HierarquiaIntegranteInfo.CodCargoSuper_hqi = CodCargoSuper_hqi
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CodPesSuper_hqi) Then
-				MyBase.SetColumnNull(ColumnNames.CodPesSuper_hqi)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodPesSuper_hqi) Then
 			HierarquiaIntegranteInfo.CodPesSuper_hqi = CodPesSuper_hqi
 			End If
 		End If 

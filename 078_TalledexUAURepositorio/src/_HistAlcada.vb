@@ -1825,15 +1825,11 @@ Public MustInherit Class _HistAlcada
 
             ' When TipoValor_halc or Obra_halc is NULL in the row, the matching info field is
             ' left unassigned instead of receiving a typed default.
-            If MyBase.IsColumnNull("TipoValor_halc") Then
-                MyBase.SetColumnNull("TipoValor_halc")
-            Else
+            If Not MyBase.IsColumnNull("TipoValor_halc") Then
                 objHistAlcadaInfo.TipoValor_halc = Me.TipoValor_halc
             End If
 
-            If MyBase.IsColumnNull("Obra_halc") Then
-                MyBase.SetColumnNull("Obra_halc")
-            Else
+            If Not MyBase.IsColumnNull("Obra_halc") Then
                 objHistAlcadaInfo.Obra_halc = Me.Obra_halc
             End If
 

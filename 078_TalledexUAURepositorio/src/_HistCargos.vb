@@ -1428,9 +1428,7 @@ Public MustInherit Class _HistCargos
 			objClass.CodCargo_HCar = Me.CodCargo_HCar      
 			objClass.DataInicio_HCar = Me.DataInicio_HCar      
 			' When DataFim_HCar is null, the returned object's DataFim_HCar is left unassigned.
-			If MyBase.IsColumnNull("DataFim_HCar") Then
-				MyBase.SetColumnNull("DataFim_HCar")
-			Else
+			If Not MyBase.IsColumnNull("DataFim_HCar") Then
 				objClass.DataFim_HCar = Me.DataFim_HCar      
 			End If
 			objClass.UsrCad_HCar = Me.UsrCad_HCar      

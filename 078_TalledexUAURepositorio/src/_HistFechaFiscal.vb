@@ -1638,9 +1638,7 @@ Public MustInherit Class _HistFechaFiscal
 			objHistFechaFiscalInfo.ApuracaoContabil_hff = Me.ApuracaoContabil_hff 
 
 			' When the column is null, the Info keeps its default value for this field.
-			If Me.IsColumnNull( "DataEncerramentoAtividade_hff" ) Then
-				Me.SetColumnNull( "DataEncerramentoAtividade_hff" )
-			Else
+			If Not Me.IsColumnNull( "DataEncerramentoAtividade_hff" ) Then
 				objHistFechaFiscalInfo.DataEncerramentoAtividade_hff = Me.DataEncerramentoAtividade_hff
 			End If
 

@@ -1817,9 +1817,7 @@ End Property
             objHistFechaFiscalBancoContaInfo.ContabilSocietario_hffbc = Me.ContabilSocietario_hffbc
             ' When UsrCad_hffbc is null in the row, the info object's UsrCad_hffbc is left
             ' unassigned.
-            If MyBase.IsColumnNull("UsrCad_hffbc") Then
-                MyBase.SetColumnNull("UsrCad_hffbc")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_hffbc") Then
                 objHistFechaFiscalBancoContaInfo.UsrCad_hffbc = Me.UsrCad_hffbc
             End If
             objHistFechaFiscalBancoContaInfo.DataAlt_hffbc = Me.DataAlt_hffbc

@@ -424,261 +424,175 @@ Partial Public MustInherit Class _HistFuncionario
             ' A null column leaves the info field at its initial value instead of assigning to
             ' it. IsColumnNull on the info object then depends on that initial state, not on
             ' this row. The same pattern repeats through EstadoCivil_HistFunc.
-            If IsColumnNull("Data_HistFunc") Then
-                SetColumnNull("Data_HistFunc")
-            Else
+            If Not IsColumnNull("Data_HistFunc") Then
                 objHistFuncionarioInfo.Data_HistFunc = Data_HistFunc
             End If
 
-            If IsColumnNull("Empresa_HistFunc") Then
-                SetColumnNull("Empresa_HistFunc")
-            Else
+            If Not IsColumnNull("Empresa_HistFunc") Then
                 objHistFuncionarioInfo.Empresa_HistFunc = Empresa_HistFunc
             End If
 
-            If IsColumnNull("Obra_HistFunc") Then
-                SetColumnNull("Obra_HistFunc")
-            Else
+            If Not IsColumnNull("Obra_HistFunc") Then
                 objHistFuncionarioInfo.Obra_HistFunc = Obra_HistFunc
             End If
 
-            If IsColumnNull("DataAdmissao_HistFunc") Then
-                SetColumnNull("DataAdmissao_HistFunc")
-            Else
+            If Not IsColumnNull("DataAdmissao_HistFunc") Then
                 objHistFuncionarioInfo.DataAdmissao_HistFunc = DataAdmissao_HistFunc
             End If
 
-            If IsColumnNull("DataDemissao_HistFunc") Then
-                SetColumnNull("DataDemissao_HistFunc")
-            Else
+            If Not IsColumnNull("DataDemissao_HistFunc") Then
                 objHistFuncionarioInfo.DataDemissao_HistFunc = DataDemissao_HistFunc
             End If
 
-            If IsColumnNull("PisPasep_HistFunc") Then
-                SetColumnNull("PisPasep_HistFunc")
-            Else
+            If Not IsColumnNull("PisPasep_HistFunc") Then
                 objHistFuncionarioInfo.PisPasep_HistFunc = PisPasep_HistFunc
             End If
 
-            If IsColumnNull("CPF_HistFunc") Then
-                SetColumnNull("CPF_HistFunc")
-            Else
+            If Not IsColumnNull("CPF_HistFunc") Then
                 objHistFuncionarioInfo.CPF_HistFunc = CPF_HistFunc
             End If
 
-            If IsColumnNull("Nome_HistFunc") Then
-                SetColumnNull("Nome_HistFunc")
-            Else
+            If Not IsColumnNull("Nome_HistFunc") Then
                 objHistFuncionarioInfo.Nome_HistFunc = Nome_HistFunc
             End If
 
-            If IsColumnNull("Matricula_HistFunc") Then
-                SetColumnNull("Matricula_HistFunc")
-            Else
+            If Not IsColumnNull("Matricula_HistFunc") Then
                 objHistFuncionarioInfo.Matricula_HistFunc = Matricula_HistFunc
             End If
 
-            If IsColumnNull("Cargo_HistFunc") Then
-                SetColumnNull("Cargo_HistFunc")
-            Else
+            If Not IsColumnNull("Cargo_HistFunc") Then
                 objHistFuncionarioInfo.Cargo_HistFunc = Cargo_HistFunc
             End If
 
-            If IsColumnNull("DataCargo_HistFunc") Then
-                SetColumnNull("DataCargo_HistFunc")
-            Else
+            If Not IsColumnNull("DataCargo_HistFunc") Then
                 objHistFuncionarioInfo.DataCargo_HistFunc = DataCargo_HistFunc
             End If
 
-            If IsColumnNull("Funcao_HistFunc") Then
-                SetColumnNull("Funcao_HistFunc")
-            Else
+            If Not IsColumnNull("Funcao_HistFunc") Then
                 objHistFuncionarioInfo.Funcao_HistFunc = Funcao_HistFunc
             End If
 
-            If IsColumnNull("DataNascimento_HistFunc") Then
-                SetColumnNull("DataNascimento_HistFunc")
-            Else
+            If Not IsColumnNull("DataNascimento_HistFunc") Then
                 objHistFuncionarioInfo.DataNascimento_HistFunc = DataNascimento_HistFunc
             End If
 
-            If IsColumnNull("Situacao_HistFunc") Then
-                SetColumnNull("Situacao_HistFunc")
-            Else
+            If Not IsColumnNull("Situacao_HistFunc") Then
                 objHistFuncionarioInfo.Situacao_HistFunc = Situacao_HistFunc
             End If
 
-            If IsColumnNull("DataSituacao_HistFunc") Then
-                SetColumnNull("DataSituacao_HistFunc")
-            Else
+            If Not IsColumnNull("DataSituacao_HistFunc") Then
                 objHistFuncionarioInfo.DataSituacao_HistFunc = DataSituacao_HistFunc
             End If
 
-            If IsColumnNull("Departamento_HistFunc") Then
-                SetColumnNull("Departamento_HistFunc")
-            Else
+            If Not IsColumnNull("Departamento_HistFunc") Then
                 objHistFuncionarioInfo.Departamento_HistFunc = Departamento_HistFunc
             End If
 
-            If IsColumnNull("MotivoDemissao_HistFunc") Then
-                SetColumnNull("MotivoDemissao_HistFunc")
-            Else
+            If Not IsColumnNull("MotivoDemissao_HistFunc") Then
                 objHistFuncionarioInfo.MotivoDemissao_HistFunc = MotivoDemissao_HistFunc
             End If
 
-            If IsColumnNull("TipoVinculo_HistFunc") Then
-                SetColumnNull("TipoVinculo_HistFunc")
-            Else
+            If Not IsColumnNull("TipoVinculo_HistFunc") Then
                 objHistFuncionarioInfo.TipoVinculo_HistFunc = TipoVinculo_HistFunc
             End If
 
-            If IsColumnNull("Salario_HistFunc") Then
-                SetColumnNull("Salario_HistFunc")
-            Else
+            If Not IsColumnNull("Salario_HistFunc") Then
                 objHistFuncionarioInfo.Salario_HistFunc = Salario_HistFunc
             End If
 
-            If IsColumnNull("DataSalario_HistFunc") Then
-                SetColumnNull("DataSalario_HistFunc")
-            Else
+            If Not IsColumnNull("DataSalario_HistFunc") Then
                 objHistFuncionarioInfo.DataSalario_HistFunc = DataSalario_HistFunc
             End If
 
-            If IsColumnNull("Sexo_HistFunc") Then
-                SetColumnNull("Sexo_HistFunc")
-            Else
+            If Not IsColumnNull("Sexo_HistFunc") Then
                 objHistFuncionarioInfo.Sexo_HistFunc = Sexo_HistFunc
             End If
 
-            If IsColumnNull("NomeMae_HistFunc") Then
-                SetColumnNull("NomeMae_HistFunc")
-            Else
+            If Not IsColumnNull("NomeMae_HistFunc") Then
                 objHistFuncionarioInfo.NomeMae_HistFunc = NomeMae_HistFunc
             End If
 
-            If IsColumnNull("RegistroDoc_HistFunc") Then
-                SetColumnNull("RegistroDoc_HistFunc")
-            Else
+            If Not IsColumnNull("RegistroDoc_HistFunc") Then
                 objHistFuncionarioInfo.RegistroDoc_HistFunc = RegistroDoc_HistFunc
             End If
 
-            If IsColumnNull("OrgaoEmissorDoc_HistFunc") Then
-                SetColumnNull("OrgaoEmissorDoc_HistFunc")
-            Else
+            If Not IsColumnNull("OrgaoEmissorDoc_HistFunc") Then
                 objHistFuncionarioInfo.OrgaoEmissorDoc_HistFunc = OrgaoEmissorDoc_HistFunc
             End If
 
-            If IsColumnNull("NacaoDoc_HistFunc") Then
-                SetColumnNull("NacaoDoc_HistFunc")
-            Else
+            If Not IsColumnNull("NacaoDoc_HistFunc") Then
                 objHistFuncionarioInfo.NacaoDoc_HistFunc = NacaoDoc_HistFunc
             End If
 
-            If IsColumnNull("UFDoc_HistFunc") Then
-                SetColumnNull("UFDoc_HistFunc")
-            Else
+            If Not IsColumnNull("UFDoc_HistFunc") Then
                 objHistFuncionarioInfo.UFDoc_HistFunc = UFDoc_HistFunc
             End If
 
-            If IsColumnNull("DataDoc_HistFunc") Then
-                SetColumnNull("DataDoc_HistFunc")
-            Else
+            If Not IsColumnNull("DataDoc_HistFunc") Then
                 objHistFuncionarioInfo.DataDoc_HistFunc = DataDoc_HistFunc
             End If
 
-            If IsColumnNull("Email_HistFunc") Then
-                SetColumnNull("Email_HistFunc")
-            Else
+            If Not IsColumnNull("Email_HistFunc") Then
                 objHistFuncionarioInfo.Email_HistFunc = Email_HistFunc
             End If
 
-            If IsColumnNull("NumBanco_HistFunc") Then
-                SetColumnNull("NumBanco_HistFunc")
-            Else
+            If Not IsColumnNull("NumBanco_HistFunc") Then
                 objHistFuncionarioInfo.NumBanco_HistFunc = NumBanco_HistFunc
             End If
 
-            If IsColumnNull("Agencia_HistFunc") Then
-                SetColumnNull("Agencia_HistFunc")
-            Else
+            If Not IsColumnNull("Agencia_HistFunc") Then
                 objHistFuncionarioInfo.Agencia_HistFunc = Agencia_HistFunc
             End If
 
-            If IsColumnNull("Conta_HistFunc") Then
-                SetColumnNull("Conta_HistFunc")
-            Else
+            If Not IsColumnNull("Conta_HistFunc") Then
                 objHistFuncionarioInfo.Conta_HistFunc = Conta_HistFunc
             End If
 
-            If IsColumnNull("DigitoConta_HistFunc") Then
-                SetColumnNull("DigitoConta_HistFunc")
-            Else
+            If Not IsColumnNull("DigitoConta_HistFunc") Then
                 objHistFuncionarioInfo.DigitoConta_HistFunc = DigitoConta_HistFunc
             End If
 
-            If IsColumnNull("Endereco_HistFunc") Then
-                SetColumnNull("Endereco_HistFunc")
-            Else
+            If Not IsColumnNull("Endereco_HistFunc") Then
                 objHistFuncionarioInfo.Endereco_HistFunc = Endereco_HistFunc
             End If
 
-            If IsColumnNull("NumEnd_HistFunc") Then
-                SetColumnNull("NumEnd_HistFunc")
-            Else
+            If Not IsColumnNull("NumEnd_HistFunc") Then
                 objHistFuncionarioInfo.NumEnd_HistFunc = NumEnd_HistFunc
             End If
 
-            If IsColumnNull("ComplementoEnd_HistFunc") Then
-                SetColumnNull("ComplementoEnd_HistFunc")
-            Else
+            If Not IsColumnNull("ComplementoEnd_HistFunc") Then
                 objHistFuncionarioInfo.ComplementoEnd_HistFunc = ComplementoEnd_HistFunc
             End If
 
-            If IsColumnNull("SetorEnd_HistFunc") Then
-                SetColumnNull("SetorEnd_HistFunc")
-            Else
+            If Not IsColumnNull("SetorEnd_HistFunc") Then
                 objHistFuncionarioInfo.SetorEnd_HistFunc = SetorEnd_HistFunc
             End If
 
-            If IsColumnNull("CidadeEnd_HistFunc") Then
-                SetColumnNull("CidadeEnd_HistFunc")
-            Else
+            If Not IsColumnNull("CidadeEnd_HistFunc") Then
                 objHistFuncionarioInfo.CidadeEnd_HistFunc = CidadeEnd_HistFunc
             End If
 
-            If IsColumnNull("NacaoEnd_HistFunc") Then
-                SetColumnNull("NacaoEnd_HistFunc")
-            Else
+            If Not IsColumnNull("NacaoEnd_HistFunc") Then
                 objHistFuncionarioInfo.NacaoEnd_HistFunc = NacaoEnd_HistFunc
             End If
 
-            If IsColumnNull("UFEnd_HistFunc") Then
-                SetColumnNull("UFEnd_HistFunc")
-            Else
+            If Not IsColumnNull("UFEnd_HistFunc") Then
                 objHistFuncionarioInfo.UFEnd_HistFunc = UFEnd_HistFunc
             End If
 
-            If IsColumnNull("CepEnd_HistFunc") Then
-                SetColumnNull("CepEnd_HistFunc")
-            Else
+            If Not IsColumnNull("CepEnd_HistFunc") Then
                 objHistFuncionarioInfo.CepEnd_HistFunc = CepEnd_HistFunc
             End If
 
-            If IsColumnNull("FoneResidencial_HistFunc") Then
-                SetColumnNull("FoneResidencial_HistFunc")
-            Else
+            If Not IsColumnNull("FoneResidencial_HistFunc") Then
                 objHistFuncionarioInfo.FoneResidencial_HistFunc = FoneResidencial_HistFunc
             End If
 
-            If IsColumnNull("FoneCelular_HistFunc") Then
-                SetColumnNull("FoneCelular_HistFunc")
-            Else
+            If Not IsColumnNull("FoneCelular_HistFunc") Then
                 objHistFuncionarioInfo.FoneCelular_HistFunc = FoneCelular_HistFunc
             End If
 
-            If IsColumnNull("EstadoCivil_HistFunc") Then
-                SetColumnNull("EstadoCivil_HistFunc")
-            Else
+            If Not IsColumnNull("EstadoCivil_HistFunc") Then
                 objHistFuncionarioInfo.EstadoCivil_HistFunc = EstadoCivil_HistFunc
             End If
 

@@ -779,9 +779,7 @@ Protected Overrides Function GetInsertCommand() As UAUADODB.Command
             objHistIntegracaoHCMInfo.DataInicio_hih = Me.DataInicio_hih
             ' When the column is null, the Info's DataFim_hih is not assigned and keeps its
             ' default.
-            If Me.IsColumnNull(ColumnNames.DataFim_hih) Then
-                Me.SetColumnNull(ColumnNames.DataFim_hih)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataFim_hih) Then
                 objHistIntegracaoHCMInfo.DataFim_hih = Me.DataFim_hih
             End If
             objHistIntegracaoHCMInfo.UsrCad_hih = Me.UsrCad_hih

@@ -207,19 +207,13 @@ Partial Public MustInherit Class _HistItensControleFisicoOrcamento
             objHistItensControleFisicoOrcamentoInfo.ObraOrc_hicfo = Me.ObraOrc_hicfo
             objHistItensControleFisicoOrcamentoInfo.CodOrc_hicfo = Me.CodOrc_hicfo
             objHistItensControleFisicoOrcamentoInfo.CodInsCompra_hicfo = Me.CodInsCompra_hicfo
-            If Me.IsColumnNull("CodInsOrcado_hicfo") Then
-                MyBase.SetColumnNull("CodInsOrcado_hicfo")
-            Else
+            If Not Me.IsColumnNull("CodInsOrcado_hicfo") Then
                 objHistItensControleFisicoOrcamentoInfo.CodInsOrcado_hicfo = Me.CodInsOrcado_hicfo
             End If
-            If Me.IsColumnNull("CategoriaCompra_hicfo") Then
-                MyBase.SetColumnNull("CategoriaCompra_hicfo")
-            Else
+            If Not Me.IsColumnNull("CategoriaCompra_hicfo") Then
                 objHistItensControleFisicoOrcamentoInfo.CategoriaCompra_hicfo = Me.CategoriaCompra_hicfo
             End If
-            If Me.IsColumnNull("CategoriaOrcada_hicfo") Then
-                MyBase.SetColumnNull("CategoriaOrcada_hicfo")
-            Else
+            If Not Me.IsColumnNull("CategoriaOrcada_hicfo") Then
                 objHistItensControleFisicoOrcamentoInfo.CategoriaOrcada_hicfo = Me.CategoriaOrcada_hicfo
             End If
             objHistItensControleFisicoOrcamentoInfo.TipoControle_hicfo = Me.TipoControle_hicfo
@@ -232,9 +226,7 @@ Partial Public MustInherit Class _HistItensControleFisicoOrcamento
             objHistItensControleFisicoOrcamentoInfo.Usuario_hicfo = Me.Usuario_hicfo
             objHistItensControleFisicoOrcamentoInfo.Data_hicfo = Me.Data_hicfo
             objHistItensControleFisicoOrcamentoInfo.NumeroControle_hicfo = Me.NumeroControle_hicfo
-            If Me.IsColumnNull("CodUnOrcada_hicfo") Then
-                MyBase.SetColumnNull("CodUnOrcada_hicfo")
-            Else
+            If Not Me.IsColumnNull("CodUnOrcada_hicfo") Then
                 objHistItensControleFisicoOrcamentoInfo.CodUnOrcada_hicfo = Me.CodUnOrcada_hicfo
             End If
 

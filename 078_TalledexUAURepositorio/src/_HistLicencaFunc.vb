@@ -361,67 +361,43 @@ Public MustInherit Class _HistLicencaFunc
             objHistLicencaFuncInfo.DataIni_HLF = Me.DataIni_HLF
             ' Null columns are not copied, so on the returned object they keep whatever a new
             ' HistLicencaFuncInfo starts with.
-            If IsColumnNull(ColumnNames.DataRet_HLF) Then
-                SetColumnNull(ColumnNames.DataRet_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.DataRet_HLF) Then
                 objHistLicencaFuncInfo.DataRet_HLF = Me.DataRet_HLF
             End If
-            If IsColumnNull(ColumnNames.Observacao_HLF) Then
-                SetColumnNull(ColumnNames.Observacao_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.Observacao_HLF) Then
                 objHistLicencaFuncInfo.Observacao_HLF = Me.Observacao_HLF
             End If
             ' UsrCad_HLF, DataIni_HLF and the key columns are copied without a null check, as they
             ' are the required columns.
             objHistLicencaFuncInfo.UsrCad_HLF = Me.UsrCad_HLF
-            If IsColumnNull(ColumnNames.TipoAcidente_HLF) Then
-                SetColumnNull(ColumnNames.TipoAcidente_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.TipoAcidente_HLF) Then
                 objHistLicencaFuncInfo.TipoAcidente_HLF = Me.TipoAcidente_HLF
             End If
-            If IsColumnNull(ColumnNames.QtdeDiasAfast_HLF) Then
-                SetColumnNull(ColumnNames.QtdeDiasAfast_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.QtdeDiasAfast_HLF) Then
                 objHistLicencaFuncInfo.QtdeDiasAfast_HLF = Me.QtdeDiasAfast_HLF
             End If
-            If IsColumnNull(ColumnNames.CodCID_HLF) Then
-                SetColumnNull(ColumnNames.CodCID_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.CodCID_HLF) Then
                 objHistLicencaFuncInfo.CodCID_HLF = Me.CodCID_HLF
             End If
-            If IsColumnNull(ColumnNames.TipoCesSind_HLF) Then
-                SetColumnNull(ColumnNames.TipoCesSind_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.TipoCesSind_HLF) Then
                 objHistLicencaFuncInfo.TipoCesSind_HLF = Me.TipoCesSind_HLF
             End If
-            If IsColumnNull(ColumnNames.CnpjCesSind_HLF) Then
-                SetColumnNull(ColumnNames.CnpjCesSind_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.CnpjCesSind_HLF) Then
                 objHistLicencaFuncInfo.CnpjCesSind_HLF = Me.CnpjCesSind_HLF
             End If
-            If IsColumnNull(ColumnNames.InfOnusRemun_HLF) Then
-                SetColumnNull(ColumnNames.InfOnusRemun_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.InfOnusRemun_HLF) Then
                 objHistLicencaFuncInfo.InfOnusRemun_HLF = Me.InfOnusRemun_HLF
             End If
-            If IsColumnNull(ColumnNames.IndEfRetroativo_HLF) Then
-                SetColumnNull(ColumnNames.IndEfRetroativo_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.IndEfRetroativo_HLF) Then
                 objHistLicencaFuncInfo.IndEfRetroativo_HLF = Me.IndEfRetroativo_HLF
             End If
-            If IsColumnNull(ColumnNames.InicioEstab_HLF) Then
-                SetColumnNull(ColumnNames.InicioEstab_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.InicioEstab_HLF) Then
                 objHistLicencaFuncInfo.InicioEstab_HLF = Me.InicioEstab_HLF
             End If
-            If IsColumnNull(ColumnNames.TerminoEstab_HLF) Then
-                SetColumnNull(ColumnNames.TerminoEstab_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.TerminoEstab_HLF) Then
                 objHistLicencaFuncInfo.TerminoEstab_HLF = Me.TerminoEstab_HLF
             End If
-            If IsColumnNull(ColumnNames.DataAltMot_HLF) Then
-                SetColumnNull(ColumnNames.DataAltMot_HLF)
-            Else
+            If Not IsColumnNull(ColumnNames.DataAltMot_HLF) Then
                 objHistLicencaFuncInfo.DataAltMot_HLF = Me.DataAltMot_HLF
             End If
             objHistLicencaFuncInfo.NumMotL_HLF = Me.NumMotL_HLF

@@ -805,9 +805,7 @@ Public MustInherit Class _HistPat
 			objHistPatInfo.DataAquis_HistPat = Me.DataAquis_HistPat
 			objHistPatInfo.UsrCad_HistPat = Me.UsrCad_HistPat
 			objHistPatInfo.DataCad_HistPat = Me.DataCad_HistPat
-			If Me.IsColumnNull("Anexos_HistPat") Then
-				Me.SetColumnNull("Anexos_HistPat")
-			Else
+			If Not Me.IsColumnNull("Anexos_HistPat") Then
 				objHistPatInfo.Anexos_HistPat = Me.Anexos_HistPat
 			End If
 			objHistPatInfo.NumPat_HistPat = Me.NumPat_HistPat

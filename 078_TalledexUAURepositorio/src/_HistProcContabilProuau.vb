@@ -881,9 +881,7 @@ Inherits SqlClientEntity
             objHistProcContabilProuauInfo.Num_hpcp = Me.Num_hpcp
             objHistProcContabilProuauInfo.DataInicio_hpcp = Me.DataInicio_hpcp
 			' When the end date is null, the info object's DataFim_hpcp is left unassigned.
-			If MyBase.IsColumnNull("DataFim_hpcp") then
-				SetColumnNull("DataFim_hpcp")
-			Else
+			If Not MyBase.IsColumnNull("DataFim_hpcp") Then
 				objHistProcContabilProuauInfo.DataFim_hpcp = Me.DataFim_hpcp
 			End If
             objHistProcContabilProuauInfo.UsrCad_hpcp = Me.UsrCad_hpcp

@@ -1506,33 +1506,23 @@ End Class
 			objHistProcContabilProuauEmpresaInfo.Num_hpcpe = Me.Num_hpcpe
 			objHistProcContabilProuauEmpresaInfo.Empresa_hpcpe = Me.Empresa_hpcpe
 			objHistProcContabilProuauEmpresaInfo.Status_hpcpe = Me.Status_hpcpe
-				If Me.IsColumnNull("DataInicio_hpcpe") Then
-					Me.SetColumnNull("DataInicio_hpcpe")
-				Else
+				If Not Me.IsColumnNull("DataInicio_hpcpe") Then
 					objHistProcContabilProuauEmpresaInfo.DataInicio_hpcpe = Me.DataInicio_hpcpe
 				End If
 		
-				If Me.IsColumnNull("DataFim_hpcpe") Then
-					Me.SetColumnNull("DataFim_hpcpe")
-				Else
+				If Not Me.IsColumnNull("DataFim_hpcpe") Then
 					objHistProcContabilProuauEmpresaInfo.DataFim_hpcpe = Me.DataFim_hpcpe
 				End If
 		
-				If Me.IsColumnNull("Execucoes_hpcpe") Then
-					Me.SetColumnNull("Execucoes_hpcpe")
-				Else
+				If Not Me.IsColumnNull("Execucoes_hpcpe") Then
 					objHistProcContabilProuauEmpresaInfo.Execucoes_hpcpe = Me.Execucoes_hpcpe
 				End If
 		
-				If Me.IsColumnNull("MesInicial_hpcpe") Then
-					Me.SetColumnNull("MesInicial_hpcpe")
-				Else
+				If Not Me.IsColumnNull("MesInicial_hpcpe") Then
 					objHistProcContabilProuauEmpresaInfo.MesInicial_hpcpe = Me.MesInicial_hpcpe
 				End If
 		
-				If Me.IsColumnNull("MesFinal_hpcpe") Then
-					Me.SetColumnNull("MesFinal_hpcpe")
-				Else
+				If Not Me.IsColumnNull("MesFinal_hpcpe") Then
 					objHistProcContabilProuauEmpresaInfo.MesFinal_hpcpe = Me.MesFinal_hpcpe
 				End If
 		

@@ -1713,9 +1713,7 @@ Public MustInherit Class _HistStatusPerson
       
 	          ' When NumCategStatus_hst is null, the property on the returned object is left
 	          ' unset.
-	          If Me.IsColumnNull(ColumnNames.NumCategStatus_hst) Then
-                    Me.SetColumnNull(ColumnNames.NumCategStatus_hst)
-          Else 
+	          If Not Me.IsColumnNull(ColumnNames.NumCategStatus_hst) Then
 			                objHistStatusPersonInfo.NumCategStatus_hst = Me.NumCategStatus_hst
 	          End If
       	

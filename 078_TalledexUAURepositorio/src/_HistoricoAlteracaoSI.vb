@@ -2359,9 +2359,7 @@ Public MustInherit Class _HistoricoAlteracaoSI
             objInfo.PrecoAnt_hsi = PrecoAnt_hsi
             objInfo.ProdEqAnt_hsi = ProdEqAnt_hsi
             ' When NumIsap_hsi is null, the info object's NumIsap_hsi is not assigned.
-            If MyBase.IsColumnNull("NumIsap_hsi") Then
-                MyBase.SetColumnNull("NumIsap_hsi")
-            Else
+            If Not MyBase.IsColumnNull("NumIsap_hsi") Then
                 objInfo.NumIsap_hsi = NumIsap_hsi
             End If
         End If

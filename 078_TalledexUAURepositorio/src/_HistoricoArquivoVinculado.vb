@@ -733,9 +733,7 @@ Public MustInherit Class _HistoricoArquivoVinculado
 
             objHistoricoArquivoVinculadoInfo.Identificador_harq = Me.Identificador_harq
 
-            If Me.IsColumnNull(ColumnNames.Empresa_harq) Then
-                Me.SetColumnNull(ColumnNames.Empresa_harq)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Empresa_harq) Then
                 objHistoricoArquivoVinculadoInfo.Empresa_harq = Me.Empresa_harq
             End If
 

@@ -684,15 +684,11 @@ Public MustInherit Class _HistoricoAtualizacoes
             objInfo.Computador_hista = Me.Computador_hista
             objInfo.UsuarioAD_hista = Me.UsuarioAD_hista
             ' A null column is not copied, so the info keeps its own default for that column.
-            If IsColumnNull("UsuarioUAU_hista") Then
-                Me.SetColumnNull("UsuarioUAU_hista")
-            Else
+            If Not IsColumnNull("UsuarioUAU_hista") Then
                 objInfo.UsuarioUAU_hista = Me.UsuarioUAU_hista
             End If
             objInfo.DataAtualizacao_hista = Me.DataAtualizacao_hista
-            If IsColumnNull("NumHvbd_hista") Then
-                Me.SetColumnNull("NumHvbd_hista")
-            Else
+            If Not IsColumnNull("NumHvbd_hista") Then
                 objInfo.NumHvbd_hista = Me.NumHvbd_hista
             End If
 

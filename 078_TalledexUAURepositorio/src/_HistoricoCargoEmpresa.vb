@@ -1593,55 +1593,39 @@ Public MustInherit Class _HistoricoCargoEmpresa
 		If((Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF)) Then
 			objInfoData.Num_HCarEmp = Me.Num_HCarEmp
 
-			If (MyBase.IsColumnNull(ColumnNames.CodCargo_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.CodCargo_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodCargo_HCarEmp) Then
 				objInfoData.CodCargo_HCarEmp = Me.CodCargo_HCarEmp
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.CodEmp_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.CodEmp_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodEmp_HCarEmp) Then
 				objInfoData.CodEmp_HCarEmp = Me.CodEmp_HCarEmp
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.Descr_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.Descr_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Descr_HCarEmp) Then
 				objInfoData.Descr_HCarEmp = Me.Descr_HCarEmp
 			End If
 
    			objInfoData.DataInicio_HCarEmp = Me.DataInicio_HCarEmp
-			If (MyBase.IsColumnNull(ColumnNames.DataTermino_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.DataTermino_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataTermino_HCarEmp) Then
 				objInfoData.DataTermino_HCarEmp = Me.DataTermino_HCarEmp
 			End If
 
 
 			objInfoData.CodCbo_HCarEmp = Me.CodCbo_HCarEmp
 			objInfoData.AtInat_HCarEmp = Me.AtInat_HCarEmp
-			If (MyBase.IsColumnNull(ColumnNames.Anexos_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_HCarEmp) Then
 				objInfoData.Anexos_HCarEmp = Me.Anexos_HCarEmp
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.UsrAlt_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.UsrAlt_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_HCarEmp) Then
 				objInfoData.UsrAlt_HCarEmp = Me.UsrAlt_HCarEmp
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.DataAlt_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.DataAlt_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataAlt_HCarEmp) Then
 				objInfoData.DataAlt_HCarEmp = Me.DataAlt_HCarEmp
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.CodEvento_HCarEmp)) Then
-				MyBase.SetColumnNull(ColumnNames.CodEvento_HCarEmp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodEvento_HCarEmp) Then
 				objInfoData.CodEvento_HCarEmp = Me.CodEvento_HCarEmp
 			End If
 

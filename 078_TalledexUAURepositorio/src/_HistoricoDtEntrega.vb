@@ -865,41 +865,27 @@ Public MustInherit Class _HistoricoDtEntrega
             objInfo.NumProc_HDt = NumProc_HDt
             ' Null columns are left unset on the returned info; only non-null values are
             ' copied across.
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataEntrega_HDt) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.DataEntrega_HDt)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataEntrega_HDt) Then
                 objInfo.DataEntrega_HDt = DataEntrega_HDt
             End If
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.Anexos_HDt) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.Anexos_HDt)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.Anexos_HDt) Then
                 objInfo.Anexos_HDt = Anexos_HDt
             End If
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.UsrAlt_HDt) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.UsrAlt_HDt)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.UsrAlt_HDt) Then
                 objInfo.UsrAlt_HDt = UsrAlt_HDt
             End If
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataAlt_HDt) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.DataAlt_HDt)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataAlt_HDt) Then
                 objInfo.DataAlt_HDt = DataAlt_HDt
             End If
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataRealEnt_HDt) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.DataRealEnt_HDt)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataRealEnt_HDt) Then
                 objInfo.DataRealEnt_HDt = DataRealEnt_HDt
             End If
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.UsrRealEnt_HDT) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.UsrRealEnt_HDT)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.UsrRealEnt_HDT) Then
                 objInfo.UsrRealEnt_HDT = UsrRealEnt_HDT
             End If
             ' Num_HDt, like the other key columns, is copied without a null check.
             objInfo.Num_HDt = Num_HDt
-            If MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataConf_HDT) Then
-                MyBase.SetColumnNull(_HistoricoDtEntrega.ColumnNames.DataConf_HDT)
-            Else
+            If Not MyBase.IsColumnNull(_HistoricoDtEntrega.ColumnNames.DataConf_HDT) Then
                 objInfo.DataConf_HDT = DataConf_HDT
             End If
         End If

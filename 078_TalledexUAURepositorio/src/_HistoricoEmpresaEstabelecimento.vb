@@ -2247,19 +2247,14 @@ End Class
                          
 			objHistoricoEmpresaEstabelecimentoInfo.CodEmp_HistEmpEst = Me.CodEmp_HistEmpEst
                          
-			' For a null column the info's field is left unset. This SetColumnNull call acts
-			' on this entity's current row, not on the info.
-			If Me.IsColumnNull("CodObr_HistEmpEst") Then
-				MyBase.SetColumnNull("CodObr_HistEmpEst")
-			Else
+			' For a null column the info's field is left unset.
+			If Not Me.IsColumnNull("CodObr_HistEmpEst") Then
 				objHistoricoEmpresaEstabelecimentoInfo.CodObr_HistEmpEst = Me.CodObr_HistEmpEst
 			End If
                          
 			objHistoricoEmpresaEstabelecimentoInfo.DataInicio_HistEmpEst = Me.DataInicio_HistEmpEst
                          
-			If Me.IsColumnNull("DataTermino_HistEmpEst") Then
-				MyBase.SetColumnNull("DataTermino_HistEmpEst")
-			Else
+			If Not Me.IsColumnNull("DataTermino_HistEmpEst") Then
 				objHistoricoEmpresaEstabelecimentoInfo.DataTermino_HistEmpEst = Me.DataTermino_HistEmpEst
 			End If
                          
@@ -2267,9 +2262,7 @@ End Class
                          
 			objHistoricoEmpresaEstabelecimentoInfo.Historico_HistEmpEst = Me.Historico_HistEmpEst
                          
-			If Me.IsColumnNull("CodEvento_HistEmpEst") Then
-				MyBase.SetColumnNull("CodEvento_HistEmpEst")
-			Else
+			If Not Me.IsColumnNull("CodEvento_HistEmpEst") Then
 				objHistoricoEmpresaEstabelecimentoInfo.CodEvento_HistEmpEst = Me.CodEvento_HistEmpEst
 			End If
                          
@@ -2281,9 +2274,7 @@ End Class
                          
 			objHistoricoEmpresaEstabelecimentoInfo.UsrAlt_HistEmpEst = Me.UsrAlt_HistEmpEst
                          
-			If Me.IsColumnNull("IdRegistro_HistEmpEst") Then
-				MyBase.SetColumnNull("IdRegistro_HistEmpEst")
-			Else
+			If Not Me.IsColumnNull("IdRegistro_HistEmpEst") Then
 				objHistoricoEmpresaEstabelecimentoInfo.IdRegistro_HistEmpEst = Me.IdRegistro_HistEmpEst
 			End If
                          

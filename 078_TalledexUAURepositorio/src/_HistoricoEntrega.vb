@@ -709,24 +709,16 @@ Public MustInherit Class _HistoricoEntrega
           objHistoricoEntregaInfo.Obra_Hen = Obra_Hen
           ' A null column leaves the matching info property unset, so the info object keeps its
           ' own null state for that column.
-          If Me.IsColumnNull("DtAtividade_Hen") Then
-            Me.SetColumnNull("DtAtividade_Hen")
-          else
+          If Not Me.IsColumnNull("DtAtividade_Hen") Then
             objHistoricoEntregaInfo.DtAtividade_Hen = DtAtividade_Hen
           End If
-          If Me.IsColumnNull("Qtde_Hen") Then
-            Me.SetColumnNull("Qtde_Hen")
-          else
+          If Not Me.IsColumnNull("Qtde_Hen") Then
             objHistoricoEntregaInfo.Qtde_Hen = Qtde_Hen
           End If
-          If Me.IsColumnNull("NumProc_Hen") Then
-            Me.SetColumnNull("NumProc_Hen")
-          else
+          If Not Me.IsColumnNull("NumProc_Hen") Then
             objHistoricoEntregaInfo.NumProc_Hen = NumProc_Hen
           End If
-          If Me.IsColumnNull("Usuario_Hen") Then
-            Me.SetColumnNull("Usuario_Hen")
-          else
+          If Not Me.IsColumnNull("Usuario_Hen") Then
             objHistoricoEntregaInfo.Usuario_Hen = Usuario_Hen
           End If
           ' QtdeCancelada_Hen and Preco_Hen are copied without a null check, as in AddNew.

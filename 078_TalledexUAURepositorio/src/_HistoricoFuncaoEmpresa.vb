@@ -2094,48 +2094,34 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
 
             infHistoricoFuncaoEmpresaInfo.CodEmp_HFunEmp = Me.CodEmp_HFunEmp
 
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.Descricao_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.Descricao_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.Descricao_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.Descricao_HFunEmp = Me.Descricao_HFunEmp
             End If
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.CodCbo_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.CodCbo_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.CodCbo_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.CodCbo_HFunEmp = Me.CodCbo_HFunEmp
             End If
 
             infHistoricoFuncaoEmpresaInfo.DataInicio_HFunEmp = Me.DataInicio_HFunEmp
 
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.DataTermino_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.DataTermino_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.DataTermino_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.DataTermino_HFunEmp = Me.DataTermino_HFunEmp
             End If
 
             infHistoricoFuncaoEmpresaInfo.AtInat_HFunEmp = Me.AtInat_HFunEmp
 
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.UsrAlt_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.UsrAlt_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.UsrAlt_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.UsrAlt_HFunEmp = Me.UsrAlt_HFunEmp
             End If
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.DataAlt_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.DataAlt_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.DataAlt_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.DataAlt_HFunEmp = Me.DataAlt_HFunEmp
             End If
 
             infHistoricoFuncaoEmpresaInfo.Acao_HFunEmp = Me.Acao_HFunEmp
 
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.Anexos_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.Anexos_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.Anexos_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.Anexos_HFunEmp = Me.Anexos_HFunEmp
             End If
-            If Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.CodEvento_HFunEmp) Then
-                Me.SetColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.CodEvento_HFunEmp)
-            Else
+            If Not Me.IsColumnNull(_HistoricoFuncaoEmpresa.ColumnNames.CodEvento_HFunEmp) Then
                 infHistoricoFuncaoEmpresaInfo.CodEvento_HFunEmp = Me.CodEvento_HFunEmp
             End If
         End If

@@ -3002,74 +3002,50 @@ Public MustInherit Class _HistoricoJornTrabEmp
 
             If Not IsColumnNull("DescTipoJornada_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DescTipoJornada_HJornTrabEmp = Me.DescTipoJornada_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DescTipoJornada_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("EntraJornada_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.EntraJornada_HJornTrabEmp = Me.EntraJornada_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("EntraJornada_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("SaidaJornada_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.SaidaJornada_HJornTrabEmp = Me.SaidaJornada_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("SaidaJornada_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("DurJornadaHor_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DurJornadaHor_HJornTrabEmp = Me.DurJornadaHor_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DurJornadaHor_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("VariacaoEntrada_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.VariacaoEntrada_HJornTrabEmp = Me.VariacaoEntrada_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("VariacaoEntrada_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("VariacaoSaida_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.VariacaoSaida_HJornTrabEmp = Me.VariacaoSaida_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("VariacaoSaida_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("DurJornadaMin_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DurJornadaMin_HJornTrabEmp = Me.DurJornadaMin_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DurJornadaMin_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("TipoIntervalo_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.TipoIntervalo_HJornTrabEmp = Me.TipoIntervalo_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("TipoIntervalo_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("InicioIntervalo_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.InicioIntervalo_HJornTrabEmp = Me.InicioIntervalo_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("InicioIntervalo_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("TerminoIntervalo_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.TerminoIntervalo_HJornTrabEmp = Me.TerminoIntervalo_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("TerminoIntervalo_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("DurIntervaloHor_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DurIntervaloHor_HJornTrabEmp = Me.DurIntervaloHor_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DurIntervaloHor_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("DurIntervaloMin_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DurIntervaloMin_HJornTrabEmp = Me.DurIntervaloMin_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DurIntervaloMin_HJornTrabEmp")
             End If
 
             objHistoricoJornTrabEmpInfo.DataAlt_HJornTrabEmp = Me.DataAlt_HJornTrabEmp
@@ -3080,20 +3056,14 @@ Public MustInherit Class _HistoricoJornTrabEmp
 
             If Not IsColumnNull("DataInicio_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DataInicio_HJornTrabEmp = Me.DataInicio_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DataInicio_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("DataTermino_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.DataTermino_HJornTrabEmp = Me.DataTermino_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("DataTermino_HJornTrabEmp")
             End If
 
             If Not IsColumnNull("CodEvento_HJornTrabEmp") Then
                 objHistoricoJornTrabEmpInfo.CodEvento_HJornTrabEmp = Me.CodEvento_HJornTrabEmp
-            Else
-                MyBase.SetColumnNull("CodEvento_HJornTrabEmp")
             End If
 
             objHistoricoJornTrabEmpInfo.Acao_HJornTrabEmp = Me.Acao_HJornTrabEmp

@@ -708,15 +708,11 @@ Public MustInherit Class _HistoricoPadrao
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		    objHistoricoPadraoInfo.Codigo_cger = Me.Codigo_cger
-            If MyBase.IsColumnNull("Desc_cger") Then
-            MyBase.SetColumnNull("Desc_cger")
-            Else 
+            If Not MyBase.IsColumnNull("Desc_cger") Then
             objHistoricoPadraoInfo.Desc_cger = Me.Desc_cger
 		    
             End If
-            If MyBase.IsColumnNull("Anexos_Cger") Then
-            MyBase.SetColumnNull("Anexos_Cger")
-            Else 
+            If Not MyBase.IsColumnNull("Anexos_Cger") Then
             objHistoricoPadraoInfo.Anexos_Cger = Me.Anexos_Cger
 		    
             End If

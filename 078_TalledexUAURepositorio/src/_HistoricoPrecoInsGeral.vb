@@ -1237,9 +1237,7 @@ Partial Public MustInherit Class _HistoricoPrecoInsGeral
 
       ' A NULL description leaves the info's DescrOrigem_hpig unset rather than copying a value
       ' into it.
-      If Me.IsColumnNull("DescrOrigem_hpig") Then
-        Me.SetColumnNull("DescrOrigem_hpig")
-      Else
+      If Not Me.IsColumnNull("DescrOrigem_hpig") Then
         objHistoricoPrecoInsGeralInfo.DescrOrigem_hpig = Me.DescrOrigem_hpig
       End If
       objHistoricoPrecoInsGeralInfo.UsrAlt_hpig = Me.UsrAlt_hpig

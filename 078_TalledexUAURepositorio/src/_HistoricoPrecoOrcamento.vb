@@ -1782,9 +1782,7 @@ Public MustInherit Class _HistoricoPrecoOrcamento
         objHistoricoPrecoOrcamentoInfo.DataAlt_hpo = Me.DataAlt_hpo
         objHistoricoPrecoOrcamentoInfo.Origem_hpo = Me.Origem_hpo
         ' A null description is not copied, so the info keeps its own default for that column.
-        If Me.IsColumnNull(ColumnNames.DescrOrigem_hpo) Then
-            Me.SetColumnNull(ColumnNames.DescrOrigem_hpo)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.DescrOrigem_hpo) Then
             objHistoricoPrecoOrcamentoInfo.DescrOrigem_hpo = Me.DescrOrigem_hpo
         End If
         objHistoricoPrecoOrcamentoInfo.UsrAlt_hpo = Me.UsrAlt_hpo

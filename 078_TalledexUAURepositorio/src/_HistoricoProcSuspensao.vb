@@ -1813,37 +1813,25 @@ Public MustInherit Class _HistoricoProcSuspensao
 			objHistoricoProcSuspensaoInfo.NumSusp_HProcSusp = Me.NumSusp_HProcSusp
 			' When a column is null on the current row, the matching Info property is not
 			' assigned and keeps the value a new Info starts with.
-			If Me.IsColumnNull("IndSuspensao_HProcSusp") Then
-				Me.SetColumnNull("IndSuspensao_HProcSusp")
-			Else
+			If Not Me.IsColumnNull("IndSuspensao_HProcSusp") Then
 				objHistoricoProcSuspensaoInfo.IndSuspensao_HProcSusp = Me.IndSuspensao_HProcSusp
 			End If
-			If Me.IsColumnNull("DataDecisao_HProcSusp") Then
-				Me.SetColumnNull("DataDecisao_HProcSusp")
-			Else
+			If Not Me.IsColumnNull("DataDecisao_HProcSusp") Then
 				objHistoricoProcSuspensaoInfo.DataDecisao_HProcSusp = Me.DataDecisao_HProcSusp
 			End If
-			If Me.IsColumnNull("IndDeposito_HProcSusp") Then
-				Me.SetColumnNull("IndDeposito_HProcSusp")
-			Else
+			If Not Me.IsColumnNull("IndDeposito_HProcSusp") Then
 				objHistoricoProcSuspensaoInfo.IndDeposito_HProcSusp = Me.IndDeposito_HProcSusp
 			End If
 			objHistoricoProcSuspensaoInfo.DataAlt_HProcSusp = Me.DataAlt_HProcSusp
 			objHistoricoProcSuspensaoInfo.UsrAlt_HProcSusp = Me.UsrAlt_HProcSusp
-			If Me.IsColumnNull("Anexos_HProcSusp") Then
-				Me.SetColumnNull("Anexos_HProcSusp")
-			Else
+			If Not Me.IsColumnNull("Anexos_HProcSusp") Then
 				objHistoricoProcSuspensaoInfo.Anexos_HProcSusp = Me.Anexos_HProcSusp
 			End If
 			objHistoricoProcSuspensaoInfo.DataInicio_HProcSusp = Me.DataInicio_HProcSusp
-			If Me.IsColumnNull("DataTermino_HProcSusp") Then
-				Me.SetColumnNull("DataTermino_HProcSusp")
-			Else
+			If Not Me.IsColumnNull("DataTermino_HProcSusp") Then
 				objHistoricoProcSuspensaoInfo.DataTermino_HProcSusp = Me.DataTermino_HProcSusp
 			End If
-			If Me.IsColumnNull("CodEvento_HProcSusp") Then
-				Me.SetColumnNull("CodEvento_HProcSusp")
-			Else
+			If Not Me.IsColumnNull("CodEvento_HProcSusp") Then
 				objHistoricoProcSuspensaoInfo.CodEvento_HProcSusp = Me.CodEvento_HProcSusp
 			End If
 		End If

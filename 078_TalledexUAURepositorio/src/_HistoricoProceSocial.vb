@@ -1387,71 +1387,46 @@ Public MustInherit Class _HistoricoProceSocial
             objInfo.TipoProc_HProce = Me.TipoProc_HProce
             objInfo.NumProc_HProce = Me.NumProc_HProce
             objInfo.CodEmp_HProce = Me.CodEmp_HProce
-            ' For a null column, the info field keeps its initial value. SetColumnNull acts on
-            ' this entity's column, which is already null, and does not touch the info object.
-            If MyBase.IsColumnNull("Descricao_HProce") Then
-                MyBase.SetColumnNull("Descricao_HProce")
-            Else
+            ' For a null column, the info field keeps its initial value.
+            If Not MyBase.IsColumnNull("Descricao_HProce") Then
                 objInfo.Descricao_HProce = Me.Descricao_HProce
             End If
-            If MyBase.IsColumnNull("Obs_HProce") Then
-                MyBase.SetColumnNull("Obs_HProce")
-            Else
+            If Not MyBase.IsColumnNull("Obs_HProce") Then
                 objInfo.Obs_HProce = Me.Obs_HProce
             End If
             objInfo.DataIniValidade_HProce = Me.DataIniValidade_HProce
-            If MyBase.IsColumnNull("DataFimValidade_HProce") Then
-                MyBase.SetColumnNull("DataFimValidade_HProce")
-            Else
+            If Not MyBase.IsColumnNull("DataFimValidade_HProce") Then
                 objInfo.DataFimValidade_HProce = Me.DataFimValidade_HProce
             End If
-            If MyBase.IsColumnNull("IdVara_HProce") Then
-                MyBase.SetColumnNull("IdVara_HProce")
-            Else
+            If Not MyBase.IsColumnNull("IdVara_HProce") Then
                 objInfo.IdVara_HProce = Me.IdVara_HProce
             End If
-            If MyBase.IsColumnNull("IndAutoria_HProce") Then
-                MyBase.SetColumnNull("IndAutoria_HProce")
-            Else
+            If Not MyBase.IsColumnNull("IndAutoria_HProce") Then
                 objInfo.IndAutoria_HProce = Me.IndAutoria_HProce
             End If
             objInfo.AtInat_HProce = Me.AtInat_HProce
-            If MyBase.IsColumnNull("Anexos_HProce") Then
-                MyBase.SetColumnNull("Anexos_HProce")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_HProce") Then
                 objInfo.Anexos_HProce = Me.Anexos_HProce
             End If
-            If MyBase.IsColumnNull("IndMateriaProc_HProce") Then
-                MyBase.SetColumnNull("IndMateriaProc_HProce")
-            Else
+            If Not MyBase.IsColumnNull("IndMateriaProc_HProce") Then
                 objInfo.IndMateriaProc_HProce = Me.IndMateriaProc_HProce
             End If
-            If MyBase.IsColumnNull("NacaoVara_HProce") Then
-                MyBase.SetColumnNull("NacaoVara_HProce")
-            Else
+            If Not MyBase.IsColumnNull("NacaoVara_HProce") Then
                 objInfo.NacaoVara_HProce = Me.NacaoVara_HProce
             End If
-            If MyBase.IsColumnNull("UfVara_HProce") Then
-                MyBase.SetColumnNull("UfVara_HProce")
-            Else
+            If Not MyBase.IsColumnNull("UfVara_HProce") Then
                 objInfo.UfVara_HProce = Me.UfVara_HProce
             End If
-            If MyBase.IsColumnNull("NumCidVara_HProce") Then
-                MyBase.SetColumnNull("NumCidVara_HProce")
-            Else
+            If Not MyBase.IsColumnNull("NumCidVara_HProce") Then
                 objInfo.NumCidVara_HProce = Me.NumCidVara_HProce
             End If
             objInfo.DataAlt_HProce = Me.DataAlt_HProce
             objInfo.UsrAlt_HProce = Me.UsrAlt_HProce
-            If MyBase.IsColumnNull("CodEvento_HProce") Then
-                MyBase.SetColumnNull("CodEvento_HProce")
-            Else
+            If Not MyBase.IsColumnNull("CodEvento_HProce") Then
                 objInfo.CodEvento_HProce = Me.CodEvento_HProce
             End If
             objInfo.DataInicio_HProce = Me.DataInicio_HProce
-            If MyBase.IsColumnNull("DataTermino_HProce") Then
-                MyBase.SetColumnNull("DataTermino_HProce")
-            Else
+            If Not MyBase.IsColumnNull("DataTermino_HProce") Then
                 objInfo.DataTermino_HProce = Me.DataTermino_HProce
             End If
         End If

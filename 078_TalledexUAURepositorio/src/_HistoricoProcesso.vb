@@ -814,34 +814,22 @@ Public MustInherit Class _HistoricoProcesso
 			objHistoricoProcessoInfo.Empresa_Hpro = Me.Empresa_Hpro
 			objHistoricoProcessoInfo.Obra_Hpro = Me.Obra_Hpro
 			objHistoricoProcessoInfo.Codigo_Hpro = Me.Codigo_Hpro
-			If MyBase.IsColumnNull("NumOc_Hpro")  Then
-				MyBase.SetColumnNull("NumOc_Hpro")
-			Else
+			If Not MyBase.IsColumnNull("NumOc_Hpro") Then
 				objHistoricoProcessoInfo.NumOc_Hpro = Me.NumOc_Hpro
 			End If
-			If MyBase.IsColumnNull("NumProc_Hpro")  Then
-				MyBase.SetColumnNull("NumProc_Hpro")
-			Else
+			If Not MyBase.IsColumnNull("NumProc_Hpro") Then
 				objHistoricoProcessoInfo.NumProc_Hpro = Me.NumProc_Hpro
 			End If
-			If MyBase.IsColumnNull("NumParc_Hpro")  Then
-				MyBase.SetColumnNull("NumParc_Hpro")
-			Else
+			If Not MyBase.IsColumnNull("NumParc_Hpro") Then
 				objHistoricoProcessoInfo.NumParc_Hpro = Me.NumParc_Hpro
 			End If
-			If MyBase.IsColumnNull("Preco_Hpro")  Then
-				MyBase.SetColumnNull("Preco_Hpro")
-			Else
+			If Not MyBase.IsColumnNull("Preco_Hpro") Then
 				objHistoricoProcessoInfo.Preco_Hpro = Me.Preco_Hpro
 			End If
-			If MyBase.IsColumnNull("DtAtividade_Hpro")  Then
-				MyBase.SetColumnNull("DtAtividade_Hpro")
-			Else
+			If Not MyBase.IsColumnNull("DtAtividade_Hpro") Then
 				objHistoricoProcessoInfo.DtAtividade_Hpro = Me.DtAtividade_Hpro
 			End If
-			If MyBase.IsColumnNull("Usuario_Hpro")  Then
-				MyBase.SetColumnNull("Usuario_Hpro")
-			Else
+			If Not MyBase.IsColumnNull("Usuario_Hpro") Then
 				objHistoricoProcessoInfo.Usuario_Hpro = Me.Usuario_Hpro
 			End If
 		End If

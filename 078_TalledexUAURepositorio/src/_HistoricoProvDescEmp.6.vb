@@ -54,48 +54,48 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
             ' keeps the default that HistoricoProvDescEmpInfo gives it. The typed property is read
             ' only when the column holds a value. A new nullable column needs the same
             ' IsColumnNull guard, or its getter will be read while the column is null.
-            If IsColumnNull("CodEntidade_PDEmp") Then SetColumnNull("CodEntidade_PDEmp") Else infoData.CodEntidade_PDEmp = CodEntidade_PDEmp
-            If IsColumnNull("Cap_PDEmp") Then SetColumnNull("Cap_PDEmp") Else infoData.Cap_PDEmp = Cap_PDEmp
-            If IsColumnNull("UsrAlt_PDEmp") Then SetColumnNull("UsrAlt_PDEmp") Else infoData.UsrAlt_PDEmp = UsrAlt_PDEmp
-            If IsColumnNull("DataAlt_PDEmp") Then SetColumnNull("DataAlt_PDEmp") Else infoData.DataAlt_PDEmp = DataAlt_PDEmp
-            If IsColumnNull("Retencao_PDEmp") Then SetColumnNull("Retencao_PDEmp") Else infoData.Retencao_PDEmp = Retencao_PDEmp
-            If IsColumnNull("CodTv_PDEmp") Then SetColumnNull("CodTv_PDEmp") Else infoData.CodTv_PDEmp = CodTv_PDEmp
-            If IsColumnNull("CodPesFav_PDEmp") Then SetColumnNull("CodPesFav_PDEmp") Else infoData.CodPesFav_PDEmp = CodPesFav_PDEmp
-            If IsColumnNull("ChequeNominal_PDEmp") Then SetColumnNull("ChequeNominal_PDEmp") Else infoData.ChequeNominal_PDEmp = ChequeNominal_PDEmp
-            If IsColumnNull("DiasTrab_PDEmp") Then SetColumnNull("DiasTrab_PDEmp") Else infoData.DiasTrab_PDEmp = DiasTrab_PDEmp
-            If IsColumnNull("CodEventoRes_PDEmp") Then SetColumnNull("CodEventoRes_PDEmp") Else infoData.CodEventoRes_PDEmp = CodEventoRes_PDEmp
-            If IsColumnNull("CodEventoPonto_PDEmp") Then SetColumnNull("CodEventoPonto_PDEmp") Else infoData.CodEventoPonto_PDEmp = CodEventoPonto_PDEmp
-            If IsColumnNull("Anexos_PDEmp") Then SetColumnNull("Anexos_PDEmp") Else infoData.Anexos_PDEmp = Anexos_PDEmp
-            If IsColumnNull("Salario_PDEmp") Then SetColumnNull("Salario_PDEmp") Else infoData.Salario_PDEmp = Salario_PDEmp
-            If IsColumnNull("Natureza_PDEmp") Then SetColumnNull("Natureza_PDEmp") Else infoData.Natureza_PDEmp = Natureza_PDEmp
-            If IsColumnNull("NumProcINSS_PDEmp") Then SetColumnNull("NumProcINSS_PDEmp") Else infoData.NumProcINSS_PDEmp = NumProcINSS_PDEmp
-            If IsColumnNull("NumProcIRRF_PDEmp") Then SetColumnNull("NumProcIRRF_PDEmp") Else infoData.NumProcIRRF_PDEmp = NumProcIRRF_PDEmp
-            If IsColumnNull("NumProcFGTS_PDEmp") Then SetColumnNull("NumProcFGTS_PDEmp") Else infoData.NumProcFGTS_PDEmp = NumProcFGTS_PDEmp
-            If IsColumnNull("VerbaIrrfPlr_PDEmp") Then SetColumnNull("VerbaIrrfPlr_PDEmp") Else infoData.VerbaIrrfPlr_PDEmp = VerbaIrrfPlr_PDEmp
-            If IsColumnNull("DiasHoras_PDEmp") Then SetColumnNull("DiasHoras_PDEmp") Else infoData.DiasHoras_PDEmp = DiasHoras_PDEmp
-            If IsColumnNull("CodIncINSS_PDEmp") Then SetColumnNull("CodIncINSS_PDEmp") Else infoData.CodIncINSS_PDEmp = CodIncINSS_PDEmp
-            If IsColumnNull("CodIncIRRF_PDEmp") Then SetColumnNull("CodIncIRRF_PDEmp") Else infoData.CodIncIRRF_PDEmp = CodIncIRRF_PDEmp
-            If IsColumnNull("CodIncFGTS_PDEmp") Then SetColumnNull("CodIncFGTS_PDEmp") Else infoData.CodIncFGTS_PDEmp = CodIncFGTS_PDEmp
-            If IsColumnNull("ExtensaoDecisao_PDEmp") Then SetColumnNull("ExtensaoDecisao_PDEmp") Else infoData.ExtensaoDecisao_PDEmp = ExtensaoDecisao_PDEmp
-            If IsColumnNull("InicioValidade_PDEmp") Then SetColumnNull("InicioValidade_PDEmp") Else infoData.InicioValidade_PDEmp = InicioValidade_PDEmp
-            If IsColumnNull("TerminoValidade_PDEmp") Then SetColumnNull("TerminoValidade_PDEmp") Else infoData.TerminoValidade_PDEmp = TerminoValidade_PDEmp
-            If IsColumnNull("DiasTrabDescFolha_PDEmp") Then SetColumnNull("DiasTrabDescFolha_PDEmp") Else infoData.DiasTrabDescFolha_PDEmp = DiasTrabDescFolha_PDEmp
-            If IsColumnNull("DiasTrabDescAdiant_PDEmp") Then SetColumnNull("DiasTrabDescAdiant_PDEmp") Else infoData.DiasTrabDescAdiant_PDEmp = DiasTrabDescAdiant_PDEmp
-            If IsColumnNull("DiasTrabDescRescisao_PDEmp") Then SetColumnNull("DiasTrabDescRescisao_PDEmp") Else infoData.DiasTrabDescRescisao_PDEmp = DiasTrabDescRescisao_PDEmp
-            If IsColumnNull("CapEstorno_PDEmp") Then SetColumnNull("CapEstorno_PDEmp") Else infoData.CapEstorno_PDEmp = CapEstorno_PDEmp
-            If IsColumnNull("Observacao_PDEmp") Then SetColumnNull("Observacao_PDEmp") Else infoData.Observacao_PDEmp = Observacao_PDEmp
+            If Not IsColumnNull("CodEntidade_PDEmp") Then infoData.CodEntidade_PDEmp = CodEntidade_PDEmp
+            If Not IsColumnNull("Cap_PDEmp") Then infoData.Cap_PDEmp = Cap_PDEmp
+            If Not IsColumnNull("UsrAlt_PDEmp") Then infoData.UsrAlt_PDEmp = UsrAlt_PDEmp
+            If Not IsColumnNull("DataAlt_PDEmp") Then infoData.DataAlt_PDEmp = DataAlt_PDEmp
+            If Not IsColumnNull("Retencao_PDEmp") Then infoData.Retencao_PDEmp = Retencao_PDEmp
+            If Not IsColumnNull("CodTv_PDEmp") Then infoData.CodTv_PDEmp = CodTv_PDEmp
+            If Not IsColumnNull("CodPesFav_PDEmp") Then infoData.CodPesFav_PDEmp = CodPesFav_PDEmp
+            If Not IsColumnNull("ChequeNominal_PDEmp") Then infoData.ChequeNominal_PDEmp = ChequeNominal_PDEmp
+            If Not IsColumnNull("DiasTrab_PDEmp") Then infoData.DiasTrab_PDEmp = DiasTrab_PDEmp
+            If Not IsColumnNull("CodEventoRes_PDEmp") Then infoData.CodEventoRes_PDEmp = CodEventoRes_PDEmp
+            If Not IsColumnNull("CodEventoPonto_PDEmp") Then infoData.CodEventoPonto_PDEmp = CodEventoPonto_PDEmp
+            If Not IsColumnNull("Anexos_PDEmp") Then infoData.Anexos_PDEmp = Anexos_PDEmp
+            If Not IsColumnNull("Salario_PDEmp") Then infoData.Salario_PDEmp = Salario_PDEmp
+            If Not IsColumnNull("Natureza_PDEmp") Then infoData.Natureza_PDEmp = Natureza_PDEmp
+            If Not IsColumnNull("NumProcINSS_PDEmp") Then infoData.NumProcINSS_PDEmp = NumProcINSS_PDEmp
+            If Not IsColumnNull("NumProcIRRF_PDEmp") Then infoData.NumProcIRRF_PDEmp = NumProcIRRF_PDEmp
+            If Not IsColumnNull("NumProcFGTS_PDEmp") Then infoData.NumProcFGTS_PDEmp = NumProcFGTS_PDEmp
+            If Not IsColumnNull("VerbaIrrfPlr_PDEmp") Then infoData.VerbaIrrfPlr_PDEmp = VerbaIrrfPlr_PDEmp
+            If Not IsColumnNull("DiasHoras_PDEmp") Then infoData.DiasHoras_PDEmp = DiasHoras_PDEmp
+            If Not IsColumnNull("CodIncINSS_PDEmp") Then infoData.CodIncINSS_PDEmp = CodIncINSS_PDEmp
+            If Not IsColumnNull("CodIncIRRF_PDEmp") Then infoData.CodIncIRRF_PDEmp = CodIncIRRF_PDEmp
+            If Not IsColumnNull("CodIncFGTS_PDEmp") Then infoData.CodIncFGTS_PDEmp = CodIncFGTS_PDEmp
+            If Not IsColumnNull("ExtensaoDecisao_PDEmp") Then infoData.ExtensaoDecisao_PDEmp = ExtensaoDecisao_PDEmp
+            If Not IsColumnNull("InicioValidade_PDEmp") Then infoData.InicioValidade_PDEmp = InicioValidade_PDEmp
+            If Not IsColumnNull("TerminoValidade_PDEmp") Then infoData.TerminoValidade_PDEmp = TerminoValidade_PDEmp
+            If Not IsColumnNull("DiasTrabDescFolha_PDEmp") Then infoData.DiasTrabDescFolha_PDEmp = DiasTrabDescFolha_PDEmp
+            If Not IsColumnNull("DiasTrabDescAdiant_PDEmp") Then infoData.DiasTrabDescAdiant_PDEmp = DiasTrabDescAdiant_PDEmp
+            If Not IsColumnNull("DiasTrabDescRescisao_PDEmp") Then infoData.DiasTrabDescRescisao_PDEmp = DiasTrabDescRescisao_PDEmp
+            If Not IsColumnNull("CapEstorno_PDEmp") Then infoData.CapEstorno_PDEmp = CapEstorno_PDEmp
+            If Not IsColumnNull("Observacao_PDEmp") Then infoData.Observacao_PDEmp = Observacao_PDEmp
             ' DataInicio_PDEmp, Acao_PDEmp and TipoHistorico_PDEmp sit among the guarded columns
             ' but are copied without a null check. This code therefore treats them as required,
             ' like the block at the top. Adding a guard here changes what callers receive when
             ' those columns are null.
             infoData.DataInicio_PDEmp = DataInicio_PDEmp
-            If IsColumnNull("DataTermino_PDEmp") Then SetColumnNull("DataTermino_PDEmp") Else infoData.DataTermino_PDEmp = DataTermino_PDEmp
+            If Not IsColumnNull("DataTermino_PDEmp") Then infoData.DataTermino_PDEmp = DataTermino_PDEmp
             infoData.Acao_PDEmp = Acao_PDEmp
-            If IsColumnNull("CodEvento_PDEmp") Then SetColumnNull("CodEvento_PDEmp") Else infoData.CodEvento_PDEmp = CodEvento_PDEmp
-            If IsColumnNull("Alocacao_PDEmp") Then SetColumnNull("Alocacao_PDEmp") Else infoData.Alocacao_PDEmp = Alocacao_PDEmp
-            If IsColumnNull("AlocacaoDiasTrabDesc_PDEmp") Then SetColumnNull("AlocacaoDiasTrabDesc_PDEmp") Else infoData.AlocacaoDiasTrabDesc_PDEmp = AlocacaoDiasTrabDesc_PDEmp
+            If Not IsColumnNull("CodEvento_PDEmp") Then infoData.CodEvento_PDEmp = CodEvento_PDEmp
+            If Not IsColumnNull("Alocacao_PDEmp") Then infoData.Alocacao_PDEmp = Alocacao_PDEmp
+            If Not IsColumnNull("AlocacaoDiasTrabDesc_PDEmp") Then infoData.AlocacaoDiasTrabDesc_PDEmp = AlocacaoDiasTrabDesc_PDEmp
             infoData.TipoHistorico_PDEmp = TipoHistorico_PDEmp
-            If IsColumnNull("IncImp_PDEmp") Then SetColumnNull("IncImp_PDEmp") Else infoData.IncImp_PDEmp = IncImp_PDEmp
+            If Not IsColumnNull("IncImp_PDEmp") Then infoData.IncImp_PDEmp = IncImp_PDEmp
 
         End If
 

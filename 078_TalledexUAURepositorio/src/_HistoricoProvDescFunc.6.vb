@@ -54,187 +54,117 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
       t.DataCad_PDFunc = DataCad_PDFunc
       ' Each optional column is tested by name before its typed property is read. On null, the
       ' info property is not assigned and keeps whatever the new info object starts with, so a
-      ' caller cannot tell a null column from that starting value. The same literal is passed to
-      ' IsColumnNull and SetColumnNull, and both must be the exact column name.
-      If Me.IsColumnNull("CodEntidade_PDFunc") Then
-        Me.SetColumnNull("CodEntidade_PDFunc")
-      Else
+      ' caller cannot tell a null column from that starting value. The literal passed to
+      ' IsColumnNull must be the exact column name.
+      If Not Me.IsColumnNull("CodEntidade_PDFunc") Then
         t.CodEntidade_PDFunc = CodEntidade_PDFunc
       End If
-      If Me.IsColumnNull("Cap_PDFunc") Then
-        Me.SetColumnNull("Cap_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Cap_PDFunc") Then
         t.Cap_PDFunc = Cap_PDFunc
       End If
-      If Me.IsColumnNull("UsrAlt_PDFunc") Then
-        Me.SetColumnNull("UsrAlt_PDFunc")
-      Else
+      If Not Me.IsColumnNull("UsrAlt_PDFunc") Then
         t.UsrAlt_PDFunc = UsrAlt_PDFunc
       End If
-      If Me.IsColumnNull("DataAlt_PDFunc") Then
-        Me.SetColumnNull("DataAlt_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DataAlt_PDFunc") Then
         t.DataAlt_PDFunc = DataAlt_PDFunc
       End If
-      If Me.IsColumnNull("Retencao_PDFunc") Then
-        Me.SetColumnNull("Retencao_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Retencao_PDFunc") Then
         t.Retencao_PDFunc = Retencao_PDFunc
       End If
-      If Me.IsColumnNull("CodTv_PDFunc") Then
-        Me.SetColumnNull("CodTv_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodTv_PDFunc") Then
         t.CodTv_PDFunc = CodTv_PDFunc
       End If
-      If Me.IsColumnNull("CodPesFav_PDFunc") Then
-        Me.SetColumnNull("CodPesFav_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodPesFav_PDFunc") Then
         t.CodPesFav_PDFunc = CodPesFav_PDFunc
       End If
-      If Me.IsColumnNull("ChequeNominal_PDFunc") Then
-        Me.SetColumnNull("ChequeNominal_PDFunc")
-      Else
+      If Not Me.IsColumnNull("ChequeNominal_PDFunc") Then
         t.ChequeNominal_PDFunc = ChequeNominal_PDFunc
       End If
-      If Me.IsColumnNull("DiasTrab_PDFunc") Then
-        Me.SetColumnNull("DiasTrab_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DiasTrab_PDFunc") Then
         t.DiasTrab_PDFunc = DiasTrab_PDFunc
       End If
-      If Me.IsColumnNull("CodEventoRes_PDFunc") Then
-        Me.SetColumnNull("CodEventoRes_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodEventoRes_PDFunc") Then
         t.CodEventoRes_PDFunc = CodEventoRes_PDFunc
       End If
-      If Me.IsColumnNull("CodEventoPonto_PDFunc") Then
-        Me.SetColumnNull("CodEventoPonto_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodEventoPonto_PDFunc") Then
         t.CodEventoPonto_PDFunc = CodEventoPonto_PDFunc
       End If
-      If Me.IsColumnNull("Anexos_PDFunc") Then
-        Me.SetColumnNull("Anexos_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Anexos_PDFunc") Then
         t.Anexos_PDFunc = Anexos_PDFunc
       End If
-      If Me.IsColumnNull("Salario_PDFunc") Then
-        Me.SetColumnNull("Salario_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Salario_PDFunc") Then
         t.Salario_PDFunc = Salario_PDFunc
       End If
-      If Me.IsColumnNull("Natureza_PDFunc") Then
-        Me.SetColumnNull("Natureza_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Natureza_PDFunc") Then
         t.Natureza_PDFunc = Natureza_PDFunc
       End If
-      If Me.IsColumnNull("NumProcINSS_PDFunc") Then
-        Me.SetColumnNull("NumProcINSS_PDFunc")
-      Else
+      If Not Me.IsColumnNull("NumProcINSS_PDFunc") Then
         t.NumProcINSS_PDFunc = NumProcINSS_PDFunc
       End If
-      If Me.IsColumnNull("NumProcIRRF_PDFunc") Then
-        Me.SetColumnNull("NumProcIRRF_PDFunc")
-      Else
+      If Not Me.IsColumnNull("NumProcIRRF_PDFunc") Then
         t.NumProcIRRF_PDFunc = NumProcIRRF_PDFunc
       End If
-      If Me.IsColumnNull("NumProcFGTS_PDFunc") Then
-        Me.SetColumnNull("NumProcFGTS_PDFunc")
-      Else
+      If Not Me.IsColumnNull("NumProcFGTS_PDFunc") Then
         t.NumProcFGTS_PDFunc = NumProcFGTS_PDFunc
       End If
-      If Me.IsColumnNull("VerbaIrrfPlr_PDFunc") Then
-        Me.SetColumnNull("VerbaIrrfPlr_PDFunc")
-      Else
+      If Not Me.IsColumnNull("VerbaIrrfPlr_PDFunc") Then
         t.VerbaIrrfPlr_PDFunc = VerbaIrrfPlr_PDFunc
       End If
-      If Me.IsColumnNull("DiasHoras_PDFunc") Then
-        Me.SetColumnNull("DiasHoras_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DiasHoras_PDFunc") Then
         t.DiasHoras_PDFunc = DiasHoras_PDFunc
       End If
-      If Me.IsColumnNull("CodIncINSS_PDFunc") Then
-        Me.SetColumnNull("CodIncINSS_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodIncINSS_PDFunc") Then
         t.CodIncINSS_PDFunc = CodIncINSS_PDFunc
       End If
-      If Me.IsColumnNull("CodIncIRRF_PDFunc") Then
-        Me.SetColumnNull("CodIncIRRF_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodIncIRRF_PDFunc") Then
         t.CodIncIRRF_PDFunc = CodIncIRRF_PDFunc
       End If
-      If Me.IsColumnNull("CodIncFGTS_PDFunc") Then
-        Me.SetColumnNull("CodIncFGTS_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodIncFGTS_PDFunc") Then
         t.CodIncFGTS_PDFunc = CodIncFGTS_PDFunc
       End If
-      If Me.IsColumnNull("ExtensaoDecisao_PDFunc") Then
-        Me.SetColumnNull("ExtensaoDecisao_PDFunc")
-      Else
+      If Not Me.IsColumnNull("ExtensaoDecisao_PDFunc") Then
         t.ExtensaoDecisao_PDFunc = ExtensaoDecisao_PDFunc
       End If
-      If Me.IsColumnNull("InicioValidade_PDFunc") Then
-        Me.SetColumnNull("InicioValidade_PDFunc")
-      Else
+      If Not Me.IsColumnNull("InicioValidade_PDFunc") Then
         t.InicioValidade_PDFunc = InicioValidade_PDFunc
       End If
-      If Me.IsColumnNull("TerminoValidade_PDFunc") Then
-        Me.SetColumnNull("TerminoValidade_PDFunc")
-      Else
+      If Not Me.IsColumnNull("TerminoValidade_PDFunc") Then
         t.TerminoValidade_PDFunc = TerminoValidade_PDFunc
       End If
-      If Me.IsColumnNull("DiasTrabDescFolha_PDFunc") Then
-        Me.SetColumnNull("DiasTrabDescFolha_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DiasTrabDescFolha_PDFunc") Then
         t.DiasTrabDescFolha_PDFunc = DiasTrabDescFolha_PDFunc
       End If
-      If Me.IsColumnNull("DiasTrabDescAdiant_PDFunc") Then
-        Me.SetColumnNull("DiasTrabDescAdiant_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DiasTrabDescAdiant_PDFunc") Then
         t.DiasTrabDescAdiant_PDFunc = DiasTrabDescAdiant_PDFunc
       End If
-      If Me.IsColumnNull("DiasTrabDescRescisao_PDFunc") Then
-        Me.SetColumnNull("DiasTrabDescRescisao_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DiasTrabDescRescisao_PDFunc") Then
         t.DiasTrabDescRescisao_PDFunc = DiasTrabDescRescisao_PDFunc
       End If
-      If Me.IsColumnNull("CapEstorno_PDFunc") Then
-        Me.SetColumnNull("CapEstorno_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CapEstorno_PDFunc") Then
         t.CapEstorno_PDFunc = CapEstorno_PDFunc
       End If
-      If Me.IsColumnNull("Observacao_PDFunc") Then
-        Me.SetColumnNull("Observacao_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Observacao_PDFunc") Then
         t.Observacao_PDFunc = Observacao_PDFunc
       End If
       ' DataInicio_PDFunc sits among the optional columns but is copied without a null check.
       ' Acao_PDFunc and TipoHistorico_PDFunc below are handled the same way, so all three are
       ' treated as required, like the block at the top.
       t.DataInicio_PDFunc = DataInicio_PDFunc
-      If Me.IsColumnNull("DataTermino_PDFunc") Then
-        Me.SetColumnNull("DataTermino_PDFunc")
-      Else
+      If Not Me.IsColumnNull("DataTermino_PDFunc") Then
         t.DataTermino_PDFunc = DataTermino_PDFunc
       End If
       t.Acao_PDFunc = Acao_PDFunc
-      If Me.IsColumnNull("CodEvento_PDFunc") Then
-        Me.SetColumnNull("CodEvento_PDFunc")
-      Else
+      If Not Me.IsColumnNull("CodEvento_PDFunc") Then
         t.CodEvento_PDFunc = CodEvento_PDFunc
       End If
-      If Me.IsColumnNull("Alocacao_PDFunc") Then
-        Me.SetColumnNull("Alocacao_PDFunc")
-      Else
+      If Not Me.IsColumnNull("Alocacao_PDFunc") Then
         t.Alocacao_PDFunc = Alocacao_PDFunc
       End If
-      If Me.IsColumnNull("AlocacaoDiasTrabDesc_PDFunc") Then
-        Me.SetColumnNull("AlocacaoDiasTrabDesc_PDFunc")
-      Else
+      If Not Me.IsColumnNull("AlocacaoDiasTrabDesc_PDFunc") Then
         t.AlocacaoDiasTrabDesc_PDFunc = AlocacaoDiasTrabDesc_PDFunc
       End If
       t.TipoHistorico_PDFunc = TipoHistorico_PDFunc
-      If Me.IsColumnNull("IncImp_PDFunc") Then
-        Me.SetColumnNull("IncImp_PDFunc")
-      Else
+      If Not Me.IsColumnNull("IncImp_PDFunc") Then
         t.IncImp_PDFunc = IncImp_PDFunc
       End If
 

@@ -866,14 +866,10 @@ Public MustInherit Class _HorarioSemanaFixa
             objHorarioSemanaFixaInfo.Num_HorSF = Me.Num_HorSF
             objHorarioSemanaFixaInfo.NumHorTr_HorSF = Me.NumHorTr_HorSF
             objHorarioSemanaFixaInfo.Dia_HorSF = Me.Dia_HorSF
-            If Me.IsColumnNull(ColumnNames.TipoDia_HorSF) Then
-                Me.SetColumnNull(ColumnNames.TipoDia_HorSF)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoDia_HorSF) Then
                 objHorarioSemanaFixaInfo.TipoDia_HorSF = Me.TipoDia_HorSF
             End If
-            If Me.IsColumnNull(ColumnNames.NumJorTr_HorSF) Then
-                Me.SetColumnNull(ColumnNames.NumJorTr_HorSF)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumJorTr_HorSF) Then
                 objHorarioSemanaFixaInfo.NumJorTr_HorSF = Me.NumJorTr_HorSF
             End If
             objHorarioSemanaFixaInfo.UsrAlt_HorSF = Me.UsrAlt_HorSF

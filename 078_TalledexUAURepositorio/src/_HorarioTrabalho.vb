@@ -1550,30 +1550,20 @@ Public MustInherit Class _HorarioTrabalho
         Dim objHorarioTrabalho As HorarioTrabalhoInfo = New HorarioTrabalhoInfo()
         If (Not DefaultView.EOF) AndAlso (Not DefaultView.BOF) Then
             objHorarioTrabalho.Num_HorTr = Num_HorTr
-            If MyBase.IsColumnNull("Desc_HorTr") Then
-                MyBase.SetColumnNull("Desc_HorTr")
-            Else
+            If Not MyBase.IsColumnNull("Desc_HorTr") Then
                 objHorarioTrabalho.Desc_HorTr = Desc_HorTr
             End If
             objHorarioTrabalho.TipoJorna_HorTr = TipoJorna_HorTr
-            If MyBase.IsColumnNull("HorNoturDiaria_HorTr") Then
-                MyBase.SetColumnNull("HorNoturDiaria_HorTr")
-            Else
+            If Not MyBase.IsColumnNull("HorNoturDiaria_HorTr") Then
                 objHorarioTrabalho.HorNoturDiaria_HorTr = HorNoturDiaria_HorTr
             End If
-            If MyBase.IsColumnNull("RegimeRevezamento_HorTr") Then
-                MyBase.SetColumnNull("RegimeRevezamento_HorTr")
-            Else
+            If Not MyBase.IsColumnNull("RegimeRevezamento_HorTr") Then
                 objHorarioTrabalho.RegimeRevezamento_HorTr = RegimeRevezamento_HorTr
             End If
-            If MyBase.IsColumnNull("DescReduzida_HorTr") Then
-                MyBase.SetColumnNull("DescReduzida_HorTr")
-            Else
+            If Not MyBase.IsColumnNull("DescReduzida_HorTr") Then
                 objHorarioTrabalho.DescReduzida_HorTr = DescReduzida_HorTr
             End If
-            If MyBase.IsColumnNull("Observacao_HorTr") Then
-                MyBase.SetColumnNull("Observacao_HorTr")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_HorTr") Then
                 objHorarioTrabalho.Observacao_HorTr = Observacao_HorTr
             End If
             objHorarioTrabalho.UsrAlt_HorTr = UsrAlt_HorTr

@@ -1836,17 +1836,13 @@ Public MustInherit Class _InadimpEtapa
             objInadimpEtapaInfo.DataInicio_ine = Me.DataInicio_ine
             ' A null end date or a null closing user leaves the matching info field at its
             ' default. No value is copied into it.
-            If Me.IsColumnNull(_InadimpEtapa.ColumnNames.DataFim_ine) Then
-                Me.SetColumnNull(_InadimpEtapa.ColumnNames.DataFim_ine)
-            Else
+            If Not Me.IsColumnNull(_InadimpEtapa.ColumnNames.DataFim_ine) Then
                 objInadimpEtapaInfo.DataFim_ine = Me.DataFim_ine
             End If
             objInadimpEtapaInfo.AtInat_ine = Me.AtInat_ine
             objInadimpEtapaInfo.UsrCad_ine = Me.UsrCad_ine
             objInadimpEtapaInfo.UsrResp_ine = Me.UsrResp_ine
-            If Me.IsColumnNull(_InadimpEtapa.ColumnNames.UsrFinalizou_ine) Then
-                Me.SetColumnNull(_InadimpEtapa.ColumnNames.UsrFinalizou_ine)
-            Else
+            If Not Me.IsColumnNull(_InadimpEtapa.ColumnNames.UsrFinalizou_ine) Then
                 objInadimpEtapaInfo.UsrFinalizou_ine = Me.UsrFinalizou_ine
             End If
             objInadimpEtapaInfo.Descr_ine = Me.Descr_ine

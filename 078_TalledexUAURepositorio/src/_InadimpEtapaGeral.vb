@@ -1431,9 +1431,7 @@ objInadimpEtapaGeralInfo.Num_ieg = Me.Num_ieg
 
 ' When DiasAtraso_ieg is null it is not copied, so the info's value stays at its
 ' default rather than receiving a converted null.
-If Me.IsColumnNull(ColumnNames.DiasAtraso_ieg) Then
-Me.SetColumnNull(ColumnNames.DiasAtraso_ieg)
-Else
+If Not Me.IsColumnNull(ColumnNames.DiasAtraso_ieg) Then
 objInadimpEtapaGeralInfo.DiasAtraso_ieg = DiasAtraso_ieg
 End If
 

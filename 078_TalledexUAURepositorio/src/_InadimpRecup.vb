@@ -1791,9 +1791,7 @@ Public MustInherit Class _InadimpRecup
             objInadimpRecupInfo.UsrCad_iep = UsrCad_iep
             ' When Status_iep is null, objInadimpRecupInfo.Status_iep is left at its default
             ' value. No value is copied for it.
-            If MyBase.IsColumnNull("Status_iep") Then
-                MyBase.SetColumnNull("Status_iep")
-            Else
+            If Not MyBase.IsColumnNull("Status_iep") Then
                 objInadimpRecupInfo.Status_iep = Status_iep
             End If
 

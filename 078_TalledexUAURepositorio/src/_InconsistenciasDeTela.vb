@@ -685,9 +685,7 @@ Public MustInherit Class _InconsistenciasDeTela
             pInconsistenciasDeTelaInfo.Campo_IDT = Campo_IDT
             pInconsistenciasDeTelaInfo.Mensagem_IDT = Mensagem_IDT
             ' When the column is null, the returned info's ValorCorreto_IDT is left unassigned.
-            If Me.IsColumnNull("ValorCorreto_IDT") Then
-                Me.SetColumnNull("ValorCorreto_IDT")
-            Else
+            If Not Me.IsColumnNull("ValorCorreto_IDT") Then
                 pInconsistenciasDeTelaInfo.ValorCorreto_IDT = ValorCorreto_IDT
             End If
 

@@ -857,26 +857,20 @@ Public MustInherit Class _Indices
             ' A NULL column leaves the info field at its default instead of reading a typed
             ' value from a NULL column. The same applies to DeParaWebService_idx and
             ' TipoIndice_idx below.
-            If MyBase.IsColumnNull("Anexos_idx") Then
-                MyBase.SetColumnNull("Anexos_idx")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_idx") Then
                 info.Anexos_idx = Me.Anexos_idx
             End If
 
             info.DataCad_idx = Me.DataCad_idx
             info.UsrCad_idx = Me.UsrCad_idx
 
-            If MyBase.IsColumnNull("DeParaWebService_idx") Then
-                MyBase.SetColumnNull("DeParaWebService_idx")
-            Else
+            If Not MyBase.IsColumnNull("DeParaWebService_idx") Then
                 info.DeParaWebService_idx = Me.DeParaWebService_idx
             End If
             info.DiasCarenciaFechamento_idx = Me.DiasCarenciaFechamento_idx
             info.AtualizaAutomatico_idx = Me.AtualizaAutomatico_idx
 
-            If MyBase.IsColumnNull("TipoIndice_idx") Then
-                MyBase.SetColumnNull("TipoIndice_idx")
-            Else
+            If Not MyBase.IsColumnNull("TipoIndice_idx") Then
                 info.TipoIndice_idx = Me.TipoIndice_idx
             End If
         End If

@@ -845,9 +845,7 @@ Public MustInherit Class _InfoUAUAgendamento
 
             ' When a column is NULL, the matching info property is not assigned, so it keeps
             ' the value the new info object started with.
-            If MyBase.IsColumnNull(ColumnNames.Descr_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.Descr_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Descr_Iagd) Then
                 objInfoUAUAgendamentoInfo.Descr_Iagd = Me.Descr_Iagd
             End If
 
@@ -857,57 +855,39 @@ Public MustInherit Class _InfoUAUAgendamento
 
             objInfoUAUAgendamentoInfo.TipoSubFreq_Iagd = Me.TipoSubFreq_Iagd
 
-            If MyBase.IsColumnNull(ColumnNames.IntervaloSubFreq_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.IntervaloSubFreq_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.IntervaloSubFreq_Iagd) Then
                 objInfoUAUAgendamentoInfo.IntervaloSubFreq_Iagd = Me.IntervaloSubFreq_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DataInicio_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.DataInicio_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataInicio_Iagd) Then
                 objInfoUAUAgendamentoInfo.DataInicio_Iagd = Me.DataInicio_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DataFim_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.DataFim_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataFim_Iagd) Then
                 objInfoUAUAgendamentoInfo.DataFim_Iagd = Me.DataFim_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.HoraInicio_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.HoraInicio_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.HoraInicio_Iagd) Then
                 objInfoUAUAgendamentoInfo.HoraInicio_Iagd = Me.HoraInicio_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.HoraFim_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.HoraFim_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.HoraFim_Iagd) Then
                 objInfoUAUAgendamentoInfo.HoraFim_Iagd = Me.HoraFim_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.UsrCad_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.UsrCad_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrCad_Iagd) Then
                 objInfoUAUAgendamentoInfo.UsrCad_Iagd = Me.UsrCad_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DataCad_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.DataCad_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataCad_Iagd) Then
                 objInfoUAUAgendamentoInfo.DataCad_Iagd = Me.DataCad_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.AtInat_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.AtInat_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.AtInat_Iagd) Then
                 objInfoUAUAgendamentoInfo.AtInat_Iagd = Me.AtInat_Iagd
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DataUltimaExec_Iagd) Then
-                MyBase.SetColumnNull(ColumnNames.DataUltimaExec_Iagd)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataUltimaExec_Iagd) Then
                 objInfoUAUAgendamentoInfo.DataUltimaExec_Iagd = Me.DataUltimaExec_Iagd
             End If
         End If

@@ -567,9 +567,7 @@ Public Function GetInfoData() As InfoUAUAtendimentoInfo
 			obj.NumIAgd_Iatd = Me.NumIAgd_Iatd
 
 		' When the category column is null, the returned object's category is left unset.
-		If MyBase.IsColumnNull(ColumnNames.NumCategComent_Iatd) Then
-			MyBase.SetColumnNull(ColumnNames.NumCategComent_Iatd)
-		Else
+		If Not MyBase.IsColumnNull(ColumnNames.NumCategComent_Iatd) Then
 			obj.NumCategComent_Iatd = Me.NumCategComent_Iatd
 		End If
 

@@ -693,24 +693,16 @@ Public MustInherit Class _InfoUAUEmail
 		If Not (CType(Me.DefaultView, RecordsetClass).EOF OrElse CType(Me.DefaultView, RecordsetClass).BOF) Then
 			
 			objInfoUAUEmailInfo.NumIAgd_Imail = Me.NumIAgd_Imail
-			If IsColumnNull("Assunto_Imail") Then
-				SetColumnNull("Assunto_Imail")
-			Else
+			If Not IsColumnNull("Assunto_Imail") Then
 				objInfoUAUEmailInfo.Assunto_Imail = Me.Assunto_Imail
 			End If
-			If IsColumnNull("Mensagem_Imail") Then
-				SetColumnNull("Mensagem_Imail")
-			Else
+			If Not IsColumnNull("Mensagem_Imail") Then
 				objInfoUAUEmailInfo.Mensagem_Imail = Me.Mensagem_Imail
 			End If
-			If IsColumnNull("DestEmail_Imail") Then
-				SetColumnNull("DestEmail_Imail")
-			Else
+			If Not IsColumnNull("DestEmail_Imail") Then
 				objInfoUAUEmailInfo.DestEmail_Imail = Me.DestEmail_Imail
 			End If
-			If IsColumnNull("DestEmailCampo_Imail") Then
-				SetColumnNull("DestEmailCampo_Imail")
-			Else
+			If Not IsColumnNull("DestEmailCampo_Imail") Then
 				objInfoUAUEmailInfo.DestEmailCampo_Imail = Me.DestEmailCampo_Imail
 			End If
 			' Copied unconditionally, matching the required columns checked by
@@ -718,9 +710,7 @@ Public MustInherit Class _InfoUAUEmail
 			objInfoUAUEmailInfo.EnviarTabDados_Imail = Me.EnviarTabDados_Imail
 			objInfoUAUEmailInfo.FiltrarRegistros_Imail = Me.FiltrarRegistros_Imail
 			objInfoUAUEmailInfo.AgruparRegistros_Imail = Me.AgruparRegistros_Imail
-			If IsColumnNull("EnviarSemRegistros_Imail") Then
-				SetColumnNull("EnviarSemRegistros_Imail")
-			Else
+			If Not IsColumnNull("EnviarSemRegistros_Imail") Then
 				objInfoUAUEmailInfo.EnviarSemRegistros_Imail = Me.EnviarSemRegistros_Imail
 			End If
 		End If

@@ -1128,13 +1128,9 @@ End Sub
 		infoUAUSMSInfo.DataHoraEnvio_psms = Me.DataHoraEnvio_psms
 		If (Not MyBase.IsColumnNull(ColumnNames.NumCelular_psms)) Then
 		infoUAUSMSInfo.NumCelular_psms = Me.NumCelular_psms
-		Else
-		MyBase.SetColumnNull(ColumnNames.NumCelular_psms)
 		End If
 		If (Not MyBase.IsColumnNull(ColumnNames.CampoCelular_psms)) Then
 		infoUAUSMSInfo.CampoCelular_psms = Me.CampoCelular_psms
-		Else
-		MyBase.SetColumnNull(ColumnNames.CampoCelular_psms)
 		End If
 		End If
 		Return infoUAUSMSInfo

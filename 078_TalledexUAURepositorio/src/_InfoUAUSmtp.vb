@@ -1355,31 +1355,21 @@ Public MustInherit Class _InfoUAUSmtp
 			objInfo.Num_Iuausmtp = Me.Num_Iuausmtp
 			' A null column leaves the matching info property at its default. UsarSSL, TipoEnvio
 			' and Remetente below are copied without a null check.
-			If MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Servidor_Iuausmtp) Then
-				MyBase.SetColumnNull(_InfoUAUSmtp.ColumnNames.Servidor_Iuausmtp)
-			Else
+			If Not MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Servidor_Iuausmtp) Then
 				objInfo.Servidor_Iuausmtp = Me.Servidor_Iuausmtp
 			End If
-			If MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Usuario_Iuausmtp) Then
-				MyBase.SetColumnNull(_InfoUAUSmtp.ColumnNames.Usuario_Iuausmtp)
-			Else
+			If Not MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Usuario_Iuausmtp) Then
 				objInfo.Usuario_Iuausmtp = Me.Usuario_Iuausmtp
 			End If
-			If MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Senha_Iuausmtp) Then
-				MyBase.SetColumnNull(_InfoUAUSmtp.ColumnNames.Senha_Iuausmtp)
-			Else
+			If Not MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Senha_Iuausmtp) Then
 				objInfo.Senha_Iuausmtp = Me.Senha_Iuausmtp
 			End If
-			If MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Porta_Iuausmtp) Then
-				MyBase.SetColumnNull(_InfoUAUSmtp.ColumnNames.Porta_Iuausmtp)
-			Else
+			If Not MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Porta_Iuausmtp) Then
 				objInfo.Porta_Iuausmtp = Me.Porta_Iuausmtp
 			End If
 			objInfo.UsarSSL_Iuausmtp = Me.UsarSSL_Iuausmtp
 			objInfo.TipoEnvio_Iuausmtp = Me.TipoEnvio_Iuausmtp
-			If MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Token_Iuausmtp) Then
-				MyBase.SetColumnNull(_InfoUAUSmtp.ColumnNames.Token_Iuausmtp)
-			Else
+			If Not MyBase.IsColumnNull(_InfoUAUSmtp.ColumnNames.Token_Iuausmtp) Then
 				objInfo.Token_Iuausmtp = Me.Token_Iuausmtp
 			End If
 			objInfo.Remetente_Iuausmtp = Me.Remetente_Iuausmtp

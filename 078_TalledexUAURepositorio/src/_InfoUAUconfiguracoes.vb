@@ -956,75 +956,51 @@ Public MustInherit Class _InfoUAUconfiguracoes
 
             ' A NULL column leaves the matching Info member unassigned, so the caller sees
             ' whatever default the Info object holds.
-            If Me.IsColumnNull("Operador_IUAUConf") Then
-                Me.SetColumnNull("Operador_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("Operador_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.Operador_IUAUConf = Me.Operador_IUAUConf
             End If
 
-            If Me.IsColumnNull("ServidorSmtp_IUAUConf") Then
-                Me.SetColumnNull("ServidorSmtp_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("ServidorSmtp_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.ServidorSmtp_IUAUConf = Me.ServidorSmtp_IUAUConf
             End If
 
-            If Me.IsColumnNull("UsuarioSMTP_IUAUConf") Then
-                Me.SetColumnNull("UsuarioSMTP_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("UsuarioSMTP_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.UsuarioSMTP_IUAUConf = Me.UsuarioSMTP_IUAUConf
             End If
 
-            If Me.IsColumnNull("SenhaSMTP_IUAUConf") Then
-                Me.SetColumnNull("SenhaSMTP_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("SenhaSMTP_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.SenhaSMTP_IUAUConf = Me.SenhaSMTP_IUAUConf
             End If
 
-            If Me.IsColumnNull("PortaSMTP_IUAUConf") Then
-                Me.SetColumnNull("PortaSMTP_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("PortaSMTP_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.PortaSMTP_IUAUConf = Me.PortaSMTP_IUAUConf
             End If
 
-            If Me.IsColumnNull("IPProxy_IUAUConf") Then
-                Me.SetColumnNull("IPProxy_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("IPProxy_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.IPProxy_IUAUConf = Me.IPProxy_IUAUConf
             End If
 
-            If Me.IsColumnNull("PortaProxy_IUAUConf") Then
-                Me.SetColumnNull("PortaProxy_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("PortaProxy_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.PortaProxy_IUAUConf = Me.PortaProxy_IUAUConf
             End If
 
-            If Me.IsColumnNull("UsuarioProxy_IUAUConf") Then
-                Me.SetColumnNull("UsuarioProxy_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("UsuarioProxy_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.UsuarioProxy_IUAUConf = Me.UsuarioProxy_IUAUConf
             End If
 
-            If Me.IsColumnNull("SenhaProxy_IUAUConf") Then
-                Me.SetColumnNull("SenhaProxy_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("SenhaProxy_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.SenhaProxy_IUAUConf = Me.SenhaProxy_IUAUConf
             End If
 
-            If Me.IsColumnNull("OperadoraSMS_IUAUConf") Then
-                Me.SetColumnNull("OperadoraSMS_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("OperadoraSMS_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.OperadoraSMS_IUAUConf = Me.OperadoraSMS_IUAUConf
             End If
 
-            If Me.IsColumnNull("UsuarioTWW_IUAUConf") Then
-                Me.SetColumnNull("UsuarioTWW_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("UsuarioTWW_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.UsuarioTWW_IUAUConf = Me.UsuarioTWW_IUAUConf
             End If
 
-            If Me.IsColumnNull("SenhaTWW_IUAUConf") Then
-                Me.SetColumnNull("SenhaTWW_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("SenhaTWW_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.SenhaTWW_IUAUConf = Me.SenhaTWW_IUAUConf
             End If
 
@@ -1032,9 +1008,7 @@ Public MustInherit Class _InfoUAUconfiguracoes
             ' check.
             objInfoUAUconfiguracoesInfo.UsarSSL_IUAUConf = Me.UsarSSL_IUAUConf()
 
-            If Me.IsColumnNull("TelefoneVirtual_IUAUConf") Then
-                Me.SetColumnNull("TelefoneVirtual_IUAUConf")
-            Else
+            If Not Me.IsColumnNull("TelefoneVirtual_IUAUConf") Then
                 objInfoUAUconfiguracoesInfo.TelefoneVirtual_IUAUConf = Me.TelefoneVirtual_IUAUConf
             End If
 

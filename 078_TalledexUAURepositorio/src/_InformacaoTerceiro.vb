@@ -1117,9 +1117,7 @@ Public Function GetInfoData() As InformacaoTerceiroInfo
 		objInformacaoTerceiroInfo.NumLotTrib_InfoTer = NumLotTrib_InfoTer
 		' When the column is null, NumProce_InfoTer on the returned object is left at its
 		' default.
-		If Me.IsColumnNull("NumProce_InfoTer") Then 
-			MyBase.SetColumnNull("NumProce_InfoTer")
-		Else
+		If Not Me.IsColumnNull("NumProce_InfoTer") Then
 			objInformacaoTerceiroInfo.NumProce_InfoTer = NumProce_InfoTer
 		End If
 		objInformacaoTerceiroInfo.DtAlteracao_InfoTer = DtAlteracao_InfoTer

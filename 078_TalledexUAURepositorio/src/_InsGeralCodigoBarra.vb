@@ -535,8 +535,8 @@ Public MustInherit Class _InsGeralCodigoBarra
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             Info.CodIns_InsBarra = Me.CodIns_InsBarra
             Info.CodMarca_InsBarra = Me.CodMarca_InsBarra
-            if MyBase.IsColumnNull("CodigoBarra_InsBarra") Then MyBase.SetColumnNull("CodigoBarra_InsBarra") else Info.CodigoBarra_InsBarra = Me.CodigoBarra_InsBarra
-            if MyBase.IsColumnNull("Anexos_InsBarra") Then MyBase.SetColumnNull("Anexos_InsBarra") else Info.Anexos_InsBarra = Me.Anexos_InsBarra
+            If Not MyBase.IsColumnNull("CodigoBarra_InsBarra") Then Info.CodigoBarra_InsBarra = Me.CodigoBarra_InsBarra
+            If Not MyBase.IsColumnNull("Anexos_InsBarra") Then Info.Anexos_InsBarra = Me.Anexos_InsBarra
             Info.UsrAlt_InsBarra = Me.UsrAlt_InsBarra
             Info.DataAlt_InsBarra = Me.DataAlt_InsBarra
         End If

@@ -1653,9 +1653,7 @@ Public MustInherit Class _InsVinculo
             objInsVinculoInfo.VincData_Iv = Me.VincData_Iv
             ' Data_Iv is copied only when the column is not NULL. Otherwise the info keeps its
             ' default.
-            If Me.IsColumnNull("Data_Iv") Then
-            Me.SetColumnNull("Data_Iv")
-            Else
+            If Not Me.IsColumnNull("Data_Iv") Then
             objInsVinculoInfo.Data_Iv = Me.Data_Iv
             End If
             objInsVinculoInfo.EmpresaVinc_Iv = Me.EmpresaVinc_Iv

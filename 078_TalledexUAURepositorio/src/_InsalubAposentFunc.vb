@@ -1379,14 +1379,10 @@ Public MustInherit Class _InsalubAposentFunc
 
 			' A null end date or Anexos leaves the info's field at its default instead of
 			' reading the column.
-			If Me.IsColumnNull(ColumnNames.DataTermino_InsApFunc) Then
-				Me.SetColumnNull(ColumnNames.DataTermino_InsApFunc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataTermino_InsApFunc) Then
 				objInsalubAposentFuncInfo.DataTermino_InsApFunc = Me.DataTermino_InsApFunc
 			End If
-			If Me.IsColumnNull(ColumnNames.Anexos_InsApFunc) Then
-				Me.SetColumnNull(ColumnNames.Anexos_InsApFunc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_InsApFunc) Then
 				objInsalubAposentFuncInfo.Anexos_InsApFunc = Me.Anexos_InsApFunc
 			End If
 			objInsalubAposentFuncInfo.InsalPeric_InsApFunc = Me.InsalPeric_InsApFunc

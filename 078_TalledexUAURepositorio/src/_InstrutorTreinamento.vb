@@ -734,15 +734,11 @@ Public MustInherit Class _InstrutorTreinamento
 
             objInstrutorTreinamentoInfo.CargaHor_InstTr = Me.CargaHor_InstTr
 
-            If Me.IsColumnNull("Observação_InstTr") Then
-                Me.SetColumnNull("Observação_InstTr")
-            Else
+            If Not Me.IsColumnNull("Observação_InstTr") Then
                 objInstrutorTreinamentoInfo.Observação_InstTr = Me.Observação_InstTr
             End If
 
-            If Me.IsColumnNull("Anexos_InstTr") Then
-                Me.SetColumnNull("Anexos_InstTr")
-            Else
+            If Not Me.IsColumnNull("Anexos_InstTr") Then
                 objInstrutorTreinamentoInfo.Anexos_InstTr = Me.Anexos_InstTr
             End If
 

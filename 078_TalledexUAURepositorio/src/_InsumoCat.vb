@@ -422,9 +422,7 @@ Partial Public MustInherit Class _InsumoCat
 			
 			objInsumoCatInfo.CodIns_ci = CodIns_ci
 			objInsumoCatInfo.CodCat_ci = CodCat_ci
-			If IsColumnNull(ColumnNames.Quem_ci) Then
-				SetColumnNull(ColumnNames.Quem_ci)
-			Else
+			If Not IsColumnNull(ColumnNames.Quem_ci) Then
 				objInsumoCatInfo.Quem_ci = Quem_ci
 			End If
 		End If	

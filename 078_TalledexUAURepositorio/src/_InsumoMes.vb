@@ -2099,57 +2099,39 @@ Public MustInherit Class _InsumoMes
 			objInfo.Obra_insm = Obra_insm
 			objInfo.CodIns_insm = CodIns_insm
 			objInfo.Mes_insm = Mes_insm
-			If IsColumnNull("Tpagto_insm") Then
-				SetColumnNull("Tpagto_insm")
-			Else
+			If Not IsColumnNull("Tpagto_insm") Then
 				objInfo.Tpagto_insm = Tpagto_insm
 			End If
 
-			If IsColumnNull("Ncompra_insm") Then
-				SetColumnNull("Ncompra_insm")
-			Else
+			If Not IsColumnNull("Ncompra_insm") Then
 				objInfo.Ncompra_insm = Ncompra_insm
 			End If
 
-			If IsColumnNull("NumPgto_insm") Then
-				SetColumnNull("NumPgto_insm")
-			Else
+			If Not IsColumnNull("NumPgto_insm") Then
 				objInfo.NumPgto_insm = NumPgto_insm
 			End If
 
-			If IsColumnNull("Compra_insm") Then
-				SetColumnNull("Compra_insm")
-			Else
+			If Not IsColumnNull("Compra_insm") Then
 				objInfo.Compra_insm = Compra_insm
 			End If
 
-			If IsColumnNull("AntCompra_insm") Then
-				SetColumnNull("AntCompra_insm")
-			Else
+			If Not IsColumnNull("AntCompra_insm") Then
 				objInfo.AntCompra_insm = AntCompra_insm
 			End If
 
-			If IsColumnNull("Util_insm") Then
-				SetColumnNull("Util_insm")
-			Else
+			If Not IsColumnNull("Util_insm") Then
 				objInfo.Util_insm = Util_insm
 			End If
 
-			If IsColumnNull("Tvenc_insm") Then
-				SetColumnNull("Tvenc_insm")
-			Else
+			If Not IsColumnNull("Tvenc_insm") Then
 				objInfo.Tvenc_insm = Tvenc_insm
 			End If
 
-			If IsColumnNull("Tcompra_insm") Then
-				SetColumnNull("Tcompra_insm")
-			Else
+			If Not IsColumnNull("Tcompra_insm") Then
 				objInfo.Tcompra_insm = Tcompra_insm
 			End If
 
-			If IsColumnNull("FezFolha_insm") Then
-				SetColumnNull("FezFolha_insm")
-			Else
+			If Not IsColumnNull("FezFolha_insm") Then
 				objInfo.FezFolha_insm = FezFolha_insm
 			End If
 		End If

@@ -837,9 +837,7 @@ Public MustInherit Class _InsumoMesDesc
 			objInsumoMesDescInfo.TVenc_IDesc = Me.TVenc_IDesc
 			' A null Anexos_IDesc is left unset on the returned object instead of being read as a
 			' Byte.
-			If MyBase.IsColumnNull(ColumnNames.Anexos_IDesc) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_IDesc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_IDesc) Then
 				objInsumoMesDescInfo.Anexos_IDesc = Me.Anexos_IDesc
 			End If
 			objInsumoMesDescInfo.DataCad_IDesc = Me.DataCad_IDesc

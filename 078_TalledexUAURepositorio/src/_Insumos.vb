@@ -3009,95 +3009,59 @@ End Sub
                 .Empresa_ins = Me.Empresa_ins
                 .Obra_ins = Me.Obra_ins
                 .Cod_ins = Me.Cod_ins
-                If Me.IsColumnNull(ColumnNames.Descr_ins) Then
-                    Me.SetColumnNull(ColumnNames.Descr_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Descr_ins) Then
                     .Descr_ins = Me.Descr_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.Unid_ins) Then
-                    Me.SetColumnNull(ColumnNames.Unid_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Unid_ins) Then
                     .Unid_ins = Me.Unid_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.CatIns_ins) Then
-                    Me.SetColumnNull(ColumnNames.CatIns_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.CatIns_ins) Then
                     .CatIns_ins = Me.CatIns_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.Anexos_ins) Then
-                    Me.SetColumnNull(ColumnNames.Anexos_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Anexos_ins) Then
                     .Anexos_ins = Me.Anexos_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.IntExt_ins) Then
-                    Me.SetColumnNull(ColumnNames.IntExt_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.IntExt_ins) Then
                     .IntExt_ins = Me.IntExt_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.DataCot_ins) Then
-                    Me.SetColumnNull(ColumnNames.DataCot_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.DataCot_ins) Then
                     .DataCot_ins = Me.DataCot_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.Estoque_ins) Then
-                    Me.SetColumnNull(ColumnNames.Estoque_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Estoque_ins) Then
                     .Estoque_ins = Me.Estoque_ins
                 End If
                 .G1G2_ins = Me.G1G2_ins
-                If Me.IsColumnNull(ColumnNames.VincReceita_ins) Then
-                    Me.SetColumnNull(ColumnNames.VincReceita_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.VincReceita_ins) Then
                     .VincReceita_ins = Me.VincReceita_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.Tipo_ins) Then
-                    Me.SetColumnNull(ColumnNames.Tipo_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Tipo_ins) Then
                     .Tipo_ins = Me.Tipo_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.Encargo_ins) Then
-                    Me.SetColumnNull(ColumnNames.Encargo_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Encargo_ins) Then
                     .Encargo_ins = Me.Encargo_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.PgtoEntPed_ins) Then
-                    Me.SetColumnNull(ColumnNames.PgtoEntPed_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.PgtoEntPed_ins) Then
                     .PgtoEntPed_ins = Me.PgtoEntPed_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.EmpTransF_ins) Then
-                    Me.SetColumnNull(ColumnNames.EmpTransF_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.EmpTransF_ins) Then
                     .EmpTransF_ins = Me.EmpTransF_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.ObraTransF_ins) Then
-                    Me.SetColumnNull(ColumnNames.ObraTransF_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.ObraTransF_ins) Then
                     .ObraTransF_ins = Me.ObraTransF_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.ProdTransF_ins) Then
-                    Me.SetColumnNull(ColumnNames.ProdTransF_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.ProdTransF_ins) Then
                     .ProdTransF_ins = Me.ProdTransF_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.ContratoTransF_ins) Then
-                    Me.SetColumnNull(ColumnNames.ContratoTransF_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.ContratoTransF_ins) Then
                     .ContratoTransF_ins = Me.ContratoTransF_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.ItemTransF_ins) Then
-                    Me.SetColumnNull(ColumnNames.ItemTransF_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.ItemTransF_ins) Then
                     .ItemTransF_ins = Me.ItemTransF_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.PgtoEnc_ins) Then
-                    Me.SetColumnNull(ColumnNames.PgtoEnc_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.PgtoEnc_ins) Then
                     .PgtoEnc_ins = Me.PgtoEnc_ins
                 End If
-                If Me.IsColumnNull(ColumnNames.VincDespesa_ins) Then
-                    Me.SetColumnNull(ColumnNames.VincDespesa_ins)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.VincDespesa_ins) Then
                     .VincDespesa_ins = Me.VincDespesa_ins
                 End If
             End With

@@ -442,271 +442,166 @@ Partial Public MustInherit Class _InsumosGeral
             objInsumosGeralInfo.Cod_ins = Me.Cod_ins
             ' Fields are read from the current row, so the caller must position the view
             ' first, for example with FindByPrimaryKey.
-            If (IsColumnNull("Descr_ins")) Then
-                ' When a column is null, its field in the returned object is never assigned
-                ' and keeps its default. A null column comes back as an unset field, not as a
-                ' converted value. SetColumnNull here acts on this object's current row, not
-                ' on the returned object.
-                SetColumnNull("Descr_ins")
-            Else
+            ' When a column is null, its field in the returned object is never assigned and
+            ' keeps its default. A null column comes back as an unset field, not as a converted
+            ' value.
+            If Not IsColumnNull("Descr_ins") Then
                 objInsumosGeralInfo.Descr_ins = Me.Descr_ins
             End If
-            If (IsColumnNull("Unid_ins")) Then
-                SetColumnNull("Unid_ins")
-            Else
+            If Not IsColumnNull("Unid_ins") Then
                 objInsumosGeralInfo.Unid_ins = Me.Unid_ins
             End If
-            If (IsColumnNull("Conf_ins")) Then
-                SetColumnNull("Conf_ins")
-            Else
+            If Not IsColumnNull("Conf_ins") Then
                 objInsumosGeralInfo.Conf_ins = Me.Conf_ins
             End If
-            If (IsColumnNull("QuemCad_ins")) Then
-                SetColumnNull("QuemCad_ins")
-            Else
+            If Not IsColumnNull("QuemCad_ins") Then
                 objInsumosGeralInfo.QuemCad_ins = Me.QuemCad_ins
             End If
             ' AtInat_ins is read with no null check. A null in that column goes straight
             ' through its property getter.
             objInsumosGeralInfo.AtInat_ins = Me.AtInat_ins
-            If (IsColumnNull("Tvenc_ins")) Then
-                SetColumnNull("Tvenc_ins")
-            Else
+            If Not IsColumnNull("Tvenc_ins") Then
                 objInsumosGeralInfo.Tvenc_ins = Me.Tvenc_ins
             End If
-            If (IsColumnNull("Compra_ins")) Then
-                SetColumnNull("Compra_ins")
-            Else
+            If Not IsColumnNull("Compra_ins") Then
                 objInsumosGeralInfo.Compra_ins = Me.Compra_ins
             End If
-            If (IsColumnNull("Antec_ins")) Then
-                SetColumnNull("Antec_ins")
-            Else
+            If Not IsColumnNull("Antec_ins") Then
                 objInsumosGeralInfo.Antec_ins = Me.Antec_ins
             End If
-            If (IsColumnNull("Util_ins")) Then
-                SetColumnNull("Util_ins")
-            Else
+            If Not IsColumnNull("Util_ins") Then
                 objInsumosGeralInfo.Util_ins = Me.Util_ins
             End If
-            If (IsColumnNull("Est_ins")) Then
-                SetColumnNull("Est_ins")
-            Else
+            If Not IsColumnNull("Est_ins") Then
                 objInsumosGeralInfo.Est_ins = Me.Est_ins
             End If
-            If (IsColumnNull("TPagto_ins")) Then
-                SetColumnNull("TPagto_ins")
-            Else
+            If Not IsColumnNull("TPagto_ins") Then
                 objInsumosGeralInfo.TPagto_ins = Me.TPagto_ins
             End If
-            If (IsColumnNull("Categ_ins")) Then
-                SetColumnNull("Categ_ins")
-            Else
+            If Not IsColumnNull("Categ_ins") Then
                 objInsumosGeralInfo.Categ_ins = Me.Categ_ins
             End If
-            If (IsColumnNull("G1G2_ins")) Then
-                SetColumnNull("G1G2_ins")
-            Else
+            If Not IsColumnNull("G1G2_ins") Then
                 objInsumosGeralInfo.G1G2_ins = Me.G1G2_ins
             End If
-            If (IsColumnNull("Cap_ins")) Then
-                SetColumnNull("Cap_ins")
-            Else
+            If Not IsColumnNull("Cap_ins") Then
                 objInsumosGeralInfo.Cap_ins = Me.Cap_ins
             End If
-            If (IsColumnNull("Mao_ins")) Then
-                SetColumnNull("Mao_ins")
-            Else
+            If Not IsColumnNull("Mao_ins") Then
                 objInsumosGeralInfo.Mao_ins = Me.Mao_ins
             End If
-            If (IsColumnNull("Encargo_ins")) Then
-                SetColumnNull("Encargo_ins")
-            Else
+            If Not IsColumnNull("Encargo_ins") Then
                 objInsumosGeralInfo.Encargo_ins = Me.Encargo_ins
             End If
-            If (IsColumnNull("Tcompra_ins")) Then
-                SetColumnNull("Tcompra_ins")
-            Else
+            If Not IsColumnNull("Tcompra_ins") Then
                 objInsumosGeralInfo.Tcompra_ins = Me.Tcompra_ins
             End If
-            If (IsColumnNull("NTVenc_ins")) Then
-                SetColumnNull("NTVenc_ins")
-            Else
+            If Not IsColumnNull("NTVenc_ins") Then
                 objInsumosGeralInfo.NTVenc_ins = Me.NTVenc_ins
             End If
-            If (IsColumnNull("Tipo_ins")) Then
-                SetColumnNull("Tipo_ins")
-            Else
+            If Not IsColumnNull("Tipo_ins") Then
                 objInsumosGeralInfo.Tipo_ins = Me.Tipo_ins
             End If
-            If (IsColumnNull("NCompra_ins")) Then
-                SetColumnNull("NCompra_ins")
-            Else
+            If Not IsColumnNull("NCompra_ins") Then
                 objInsumosGeralInfo.NCompra_ins = Me.NCompra_ins
             End If
-            If (IsColumnNull("DtVenc_ins")) Then
-                SetColumnNull("DtVenc_ins")
-            Else
+            If Not IsColumnNull("DtVenc_ins") Then
                 objInsumosGeralInfo.DtVenc_ins = Me.DtVenc_ins
             End If
-            If (IsColumnNull("DataCad_ins")) Then
-                SetColumnNull("DataCad_ins")
-            Else
+            If Not IsColumnNull("DataCad_ins") Then
                 objInsumosGeralInfo.DataCad_ins = Me.DataCad_ins
             End If
-            If (IsColumnNull("DataAlt_ins")) Then
-                SetColumnNull("DataAlt_ins")
-            Else
+            If Not IsColumnNull("DataAlt_ins") Then
                 objInsumosGeralInfo.DataAlt_ins = Me.DataAlt_ins
             End If
-            If (IsColumnNull("UsrAlt_ins")) Then
-                SetColumnNull("UsrAlt_ins")
-            Else
+            If Not IsColumnNull("UsrAlt_ins") Then
                 objInsumosGeralInfo.UsrAlt_ins = Me.UsrAlt_ins
             End If
-            If (IsColumnNull("Anexos_ins")) Then
-                SetColumnNull("Anexos_ins")
-            Else
+            If Not IsColumnNull("Anexos_ins") Then
                 objInsumosGeralInfo.Anexos_ins = Me.Anexos_ins
             End If
-            If (IsColumnNull("CodTipoNet_ins")) Then
-                SetColumnNull("CodTipoNet_ins")
-            Else
+            If Not IsColumnNull("CodTipoNet_ins") Then
                 objInsumosGeralInfo.CodTipoNet_ins = Me.CodTipoNet_ins
             End If
-            If (IsColumnNull("CodDeprec_ins")) Then
-                SetColumnNull("CodDeprec_ins")
-            Else
+            If Not IsColumnNull("CodDeprec_ins") Then
                 objInsumosGeralInfo.CodDeprec_ins = Me.CodDeprec_ins
             End If
-            If (IsColumnNull("CodGrupo_Ins")) Then
-                SetColumnNull("CodGrupo_Ins")
-            Else
+            If Not IsColumnNull("CodGrupo_Ins") Then
                 objInsumosGeralInfo.CodGrupo_Ins = Me.CodGrupo_Ins
             End If
-            If (IsColumnNull("Patrimonio_Ins")) Then
-                SetColumnNull("Patrimonio_Ins")
-            Else
+            If Not IsColumnNull("Patrimonio_Ins") Then
                 objInsumosGeralInfo.Patrimonio_Ins = Me.Patrimonio_Ins
             End If
-            If (IsColumnNull("Preco_ins")) Then
-                SetColumnNull("Preco_ins")
-            Else
+            If Not IsColumnNull("Preco_ins") Then
                 objInsumosGeralInfo.Preco_ins = Me.Preco_ins
             End If
-            If (IsColumnNull("Dtcot_ins")) Then
-                SetColumnNull("Dtcot_ins")
-            Else
+            If Not IsColumnNull("Dtcot_ins") Then
                 objInsumosGeralInfo.Dtcot_ins = Me.Dtcot_ins
             End If
-            If (IsColumnNull("Moeda_ins")) Then
-                SetColumnNull("Moeda_ins")
-            Else
+            If Not IsColumnNull("Moeda_ins") Then
                 objInsumosGeralInfo.Moeda_ins = Me.Moeda_ins
             End If
-            If (IsColumnNull("PrecoImProd_ins")) Then
-                SetColumnNull("PrecoImProd_ins")
-            Else
+            If Not IsColumnNull("PrecoImProd_ins") Then
                 objInsumosGeralInfo.PrecoImProd_ins = Me.PrecoImProd_ins
             End If
-            If (IsColumnNull("PorServ_Ins")) Then
-                SetColumnNull("PorServ_Ins")
-            Else
+            If Not IsColumnNull("PorServ_Ins") Then
                 objInsumosGeralInfo.PorServ_Ins = Me.PorServ_Ins
             End If
-            If (IsColumnNull("CapAplic_Ins")) Then
-                SetColumnNull("CapAplic_Ins")
-            Else
+            If Not IsColumnNull("CapAplic_Ins") Then
                 objInsumosGeralInfo.CapAplic_Ins = Me.CapAplic_Ins
             End If
-            If (IsColumnNull("QtdeEstMin_Ins")) Then
-                SetColumnNull("QtdeEstMin_Ins")
-            Else
+            If Not IsColumnNull("QtdeEstMin_Ins") Then
                 objInsumosGeralInfo.QtdeEstMin_Ins = Me.QtdeEstMin_Ins
             End If
-            If (IsColumnNull("QtdeEstMax_Ins")) Then
-                SetColumnNull("QtdeEstMax_Ins")
-            Else
+            If Not IsColumnNull("QtdeEstMax_Ins") Then
                 objInsumosGeralInfo.QtdeEstMax_Ins = Me.QtdeEstMax_Ins
             End If
-            If (IsColumnNull("CodLocArm_Ins")) Then
-                SetColumnNull("CodLocArm_Ins")
-            Else
+            If Not IsColumnNull("CodLocArm_Ins") Then
                 objInsumosGeralInfo.CodLocArm_Ins = Me.CodLocArm_Ins
             End If
-            If (IsColumnNull("NCM_Ins")) Then
-                SetColumnNull("NCM_Ins")
-            Else
+            If Not IsColumnNull("NCM_Ins") Then
                 objInsumosGeralInfo.NCM_Ins = Me.NCM_Ins
             End If
-            If (IsColumnNull("IndUtilizacaoBem_ins")) Then
-                SetColumnNull("IndUtilizacaoBem_ins")
-            Else
+            If Not IsColumnNull("IndUtilizacaoBem_ins") Then
                 objInsumosGeralInfo.IndUtilizacaoBem_ins = Me.IndUtilizacaoBem_ins
             End If
-            If (IsColumnNull("CapEstorno_ins")) Then
-                SetColumnNull("CapEstorno_ins")
-            Else
+            If Not IsColumnNull("CapEstorno_ins") Then
                 objInsumosGeralInfo.CapEstorno_ins = Me.CapEstorno_ins
             End If
-            If (IsColumnNull("ControlaPrecoMeta_Ins")) Then
-                SetColumnNull("ControlaPrecoMeta_Ins")
-            Else
+            If Not IsColumnNull("ControlaPrecoMeta_Ins") Then
                 objInsumosGeralInfo.ControlaPrecoMeta_Ins = Me.ControlaPrecoMeta_Ins
             End If
-            If (IsColumnNull("CapacTrabEquip_ins")) Then
-                SetColumnNull("CapacTrabEquip_ins")
-            Else
+            If Not IsColumnNull("CapacTrabEquip_ins") Then
                 objInsumosGeralInfo.CapacTrabEquip_ins = Me.CapacTrabEquip_ins
             End If
-            If (IsColumnNull("CodMarcPat_Ins")) Then
-                SetColumnNull("CodMarcPat_Ins")
-            Else
+            If Not IsColumnNull("CodMarcPat_Ins") Then
                 objInsumosGeralInfo.CodMarcPat_Ins = Me.CodMarcPat_Ins
             End If
-            If (IsColumnNull("ItemManutPat_Ins")) Then
-                SetColumnNull("ItemManutPat_Ins")
-            Else
+            If Not IsColumnNull("ItemManutPat_Ins") Then
                 objInsumosGeralInfo.ItemManutPat_Ins = Me.ItemManutPat_Ins
             End If
-            If (IsColumnNull("CodSubGrPat_Ins")) Then
-                SetColumnNull("CodSubGrPat_Ins")
-            Else
+            If Not IsColumnNull("CodSubGrPat_Ins") Then
                 objInsumosGeralInfo.CodSubGrPat_Ins = Me.CodSubGrPat_Ins
             End If
-            If (IsColumnNull("NumApi_ins")) Then
-                SetColumnNull("NumApi_ins")
-            Else
+            If Not IsColumnNull("NumApi_ins") Then
                 objInsumosGeralInfo.NumApi_ins = Me.NumApi_ins
             End If
-            If (IsColumnNull("CEST_ins")) Then
-                SetColumnNull("CEST_ins")
-            Else
+            If Not IsColumnNull("CEST_ins") Then
                 objInsumosGeralInfo.CEST_ins = Me.CEST_ins
             End If
-            If (IsColumnNull("CapTransacaoFin_ins")) Then
-                SetColumnNull("CapTransacaoFin_ins")
-            Else
+            If Not IsColumnNull("CapTransacaoFin_ins") Then
                 objInsumosGeralInfo.CapTransacaoFin_ins = Me.CapTransacaoFin_ins
             End If
-            If (IsColumnNull("CategMovFin_ins")) Then
-                SetColumnNull("CategMovFin_ins")
-            Else
+            If Not IsColumnNull("CategMovFin_ins") Then
                 objInsumosGeralInfo.CategMovFin_ins = Me.CategMovFin_ins
             End If
-            If (IsColumnNull("PorcTolEntrega_ins")) Then
-                SetColumnNull("PorcTolEntrega_ins")
-            Else
+            If Not IsColumnNull("PorcTolEntrega_ins") Then
                 objInsumosGeralInfo.PorcTolEntrega_ins = Me.PorcTolEntrega_ins
             End If
-            If (IsColumnNull("PorcTotPrecoUnit_ins")) Then
-                SetColumnNull("PorcTotPrecoUnit_ins")
-            Else
+            If Not IsColumnNull("PorcTotPrecoUnit_ins") Then
                 objInsumosGeralInfo.PorcTotPrecoUnit_ins = Me.PorcTotPrecoUnit_ins
             End If
-            If (IsColumnNull("PorcTotPrecoUnitReducao_ins")) Then
-                SetColumnNull("PorcTotPrecoUnitReducao_ins")
-            Else
+            If Not IsColumnNull("PorcTotPrecoUnitReducao_ins") Then
                 objInsumosGeralInfo.PorcTotPrecoUnitReducao_ins = Me.PorcTotPrecoUnitReducao_ins
             End If
         End If

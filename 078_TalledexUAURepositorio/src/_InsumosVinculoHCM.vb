@@ -2042,31 +2042,21 @@ Public MustInherit Class _InsumosVinculoHCM
             objTmpInsumosVinculoHCMInfo.DtInicio_ivh = Me.DtInicio_ivh
 			' For a null column the info member is not assigned and keeps its default value. The
 			' same applies to the other nullable columns below.
-			If Me.IsColumnNull(ColumnNames.DtFim_ivh) Then
-                Me.SetColumnNull(ColumnNames.DtFim_ivh)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DtFim_ivh) Then
                 objTmpInsumosVinculoHCMInfo.DtFim_ivh = Me.DtFim_ivh
 			End If
-			If Me.IsColumnNull(ColumnNames.Empresa_ivh) Then
-                Me.SetColumnNull(ColumnNames.Empresa_ivh)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Empresa_ivh) Then
                 objTmpInsumosVinculoHCMInfo.Empresa_ivh = Me.Empresa_ivh
 			End If
-			If Me.IsColumnNull(ColumnNames.Obra_ivh) Then
-                Me.SetColumnNull(ColumnNames.Obra_ivh)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Obra_ivh) Then
                 objTmpInsumosVinculoHCMInfo.Obra_ivh = Me.Obra_ivh
 			End If
             objTmpInsumosVinculoHCMInfo.UsrAlteracao_ivh = Me.UsrAlteracao_ivh
             objTmpInsumosVinculoHCMInfo.DtAlteracao_ivh = Me.DtAlteracao_ivh
-			If Me.IsColumnNull(ColumnNames.EstCargoHCM_ivh) Then
-                Me.SetColumnNull(ColumnNames.EstCargoHCM_ivh)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.EstCargoHCM_ivh) Then
                 objTmpInsumosVinculoHCMInfo.EstCargoHCM_ivh = Me.EstCargoHCM_ivh
 			End If
-			If Me.IsColumnNull(ColumnNames.CodCargoHCM_ivh) Then
-                Me.SetColumnNull(ColumnNames.CodCargoHCM_ivh)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodCargoHCM_ivh) Then
                 objTmpInsumosVinculoHCMInfo.CodCargoHCM_ivh = Me.CodCargoHCM_ivh
 			End If
             objTmpInsumosVinculoHCMInfo.MesPlanejado_ivh = Me.MesPlanejado_ivh

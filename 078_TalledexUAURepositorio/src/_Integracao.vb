@@ -617,21 +617,15 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 			objIntegracaoInfo.Nome_int = Me.Nome_int
 			' When a nullable column is null, the matching property of the returned info is left
 			' unassigned.
-			If MyBase.IsColumnNull(_Integracao.ColumnNames.Descr_int) Then
-				MyBase.SetColumnNull(_Integracao.ColumnNames.Descr_int)
-			Else
+			If Not MyBase.IsColumnNull(_Integracao.ColumnNames.Descr_int) Then
 				objIntegracaoInfo.Descr_int = Me.Descr_int
 			End If
 			objIntegracaoInfo.UsrCad_int = Me.UsrCad_int
 			objIntegracaoInfo.DataCad_int = Me.DataCad_int
-			If MyBase.IsColumnNull(_Integracao.ColumnNames.UsrAlt_int) Then
-				MyBase.SetColumnNull(_Integracao.ColumnNames.UsrAlt_int)
-			Else
+			If Not MyBase.IsColumnNull(_Integracao.ColumnNames.UsrAlt_int) Then
 				objIntegracaoInfo.UsrAlt_int = Me.UsrAlt_int
 			End If
-			If MyBase.IsColumnNull(_Integracao.ColumnNames.DataAlt_int) Then
-				MyBase.SetColumnNull(_Integracao.ColumnNames.DataAlt_int)
-			Else
+			If Not MyBase.IsColumnNull(_Integracao.ColumnNames.DataAlt_int) Then
 				objIntegracaoInfo.DataAlt_int = Me.DataAlt_int
 			End If
 			objIntegracaoInfo.Ativo_int = Me.Ativo_int

@@ -942,52 +942,36 @@ Public MustInherit Class _IntegracaoProcessoPagtoHCM
 				objIntegracaoProcessoPagtoHCMInfo.Num_iph = Me.Num_iph
 				objIntegracaoProcessoPagtoHCMInfo.CodCifHCM_iph = Me.CodCifHCM_iph
 				' For a null column the info field is not assigned and keeps its own default.
-				If Me.IsColumnNull("CodForn_iph") Then
-					Me.SetColumnNull("CodForn_iph")
-				Else
+				If Not Me.IsColumnNull("CodForn_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.CodForn_iph = Me.CodForn_iph
 				End If 
 				objIntegracaoProcessoPagtoHCMInfo.GerarDocFiscal_iph = Me.GerarDocFiscal_iph
-				If Me.IsColumnNull("EspecieDoc_iph") Then
-					Me.SetColumnNull("EspecieDoc_iph")
-				Else
+				If Not Me.IsColumnNull("EspecieDoc_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.EspecieDoc_iph = Me.EspecieDoc_iph
 				End If 
-				If Me.IsColumnNull("DtDocFiscal_iph") Then
-					Me.SetColumnNull("DtDocFiscal_iph")
-				Else
+				If Not Me.IsColumnNull("DtDocFiscal_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.DtDocFiscal_iph = Me.DtDocFiscal_iph
 				End If 
 				objIntegracaoProcessoPagtoHCMInfo.UsrAlteracao_iph = Me.UsrAlteracao_iph
 				objIntegracaoProcessoPagtoHCMInfo.DtAlteracao_iph = Me.DtAlteracao_iph
 				objIntegracaoProcessoPagtoHCMInfo.TipoFornecedor_iph = Me.TipoFornecedor_iph
 				objIntegracaoProcessoPagtoHCMInfo.AgruparProcesso_iph = Me.AgruparProcesso_iph
-				If Me.IsColumnNull("CodFornProcAgrupado_iph") Then
-					Me.SetColumnNull("CodFornProcAgrupado_iph")
-				Else
+				If Not Me.IsColumnNull("CodFornProcAgrupado_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.CodFornProcAgrupado_iph = Me.CodFornProcAgrupado_iph
 				End If 
 				objIntegracaoProcessoPagtoHCMInfo.AgruparComOutrosCIF_iph = Me.AgruparComOutrosCIF_iph
 				objIntegracaoProcessoPagtoHCMInfo.Encargo_iph = Me.Encargo_iph
 				objIntegracaoProcessoPagtoHCMInfo.ProcServico_iph = Me.ProcServico_iph
-				If Me.IsColumnNull("CodComp_iph") Then
-					Me.SetColumnNull("CodComp_iph")
-				Else
+				If Not Me.IsColumnNull("CodComp_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.CodComp_iph = Me.CodComp_iph
 				End If 
-				If Me.IsColumnNull("TipoImposto_iph") Then
-					Me.SetColumnNull("TipoImposto_iph")
-				Else
+				If Not Me.IsColumnNull("TipoImposto_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.TipoImposto_iph = Me.TipoImposto_iph
 				End If 
-				If Me.IsColumnNull("NumCimp_iph") Then
-					Me.SetColumnNull("NumCimp_iph")
-				Else
+				If Not Me.IsColumnNull("NumCimp_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.NumCimp_iph = Me.NumCimp_iph
 				End If 
-				If Me.IsColumnNull("CodIns_iph") Then
-					Me.SetColumnNull("CodIns_iph")
-				Else
+				If Not Me.IsColumnNull("CodIns_iph") Then
 					objIntegracaoProcessoPagtoHCMInfo.CodIns_iph = Me.CodIns_iph
 				End If 
 			End If

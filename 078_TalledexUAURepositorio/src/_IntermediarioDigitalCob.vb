@@ -1895,39 +1895,27 @@ Public MustInherit Class _IntermediarioDigitalCob
 			objIntermediarioDigitalCobInfo.NumIntermediario_idc = NumIntermediario_idc
 			objIntermediarioDigitalCobInfo.Status_idc = Status_idc
 			' A null column leaves the matching info field at its default.
-			If (MyBase.IsColumnNull(ColumnNames.UrlWebHook_idc)) Then
-				MyBase.SetColumnNull(ColumnNames.UrlWebHook_idc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UrlWebHook_idc) Then
 				objIntermediarioDigitalCobInfo.UrlWebHook_idc = UrlWebHook_idc
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.LogoImpressaoBoleto_idc)) Then
-				MyBase.SetColumnNull(ColumnNames.LogoImpressaoBoleto_idc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.LogoImpressaoBoleto_idc) Then
 				objIntermediarioDigitalCobInfo.LogoImpressaoBoleto_idc = LogoImpressaoBoleto_idc
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.CapTarifa_idc)) Then
-				MyBase.SetColumnNull(ColumnNames.CapTarifa_idc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapTarifa_idc) Then
 				objIntermediarioDigitalCobInfo.CapTarifa_idc = CapTarifa_idc
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.CodCategFinan_idc)) Then
-				MyBase.SetColumnNull(ColumnNames.CodCategFinan_idc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodCategFinan_idc) Then
 				objIntermediarioDigitalCobInfo.CodCategFinan_idc = CodCategFinan_idc
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.QtdeDiasBaixaBoleto_idc)) Then
-				MyBase.SetColumnNull(ColumnNames.QtdeDiasBaixaBoleto_idc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.QtdeDiasBaixaBoleto_idc) Then
 				objIntermediarioDigitalCobInfo.QtdeDiasBaixaBoleto_idc = QtdeDiasBaixaBoleto_idc
 			End If
 
-			If (MyBase.IsColumnNull(ColumnNames.QtdeDiasBaixaBoletoAvulso_idc)) Then
-				MyBase.SetColumnNull(ColumnNames.QtdeDiasBaixaBoletoAvulso_idc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.QtdeDiasBaixaBoletoAvulso_idc) Then
 				objIntermediarioDigitalCobInfo.QtdeDiasBaixaBoletoAvulso_idc = QtdeDiasBaixaBoletoAvulso_idc
 			End If
 

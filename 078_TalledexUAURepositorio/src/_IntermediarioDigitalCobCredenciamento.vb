@@ -772,26 +772,17 @@ Public MustInherit Class _IntermediarioDigitalCobCredenciamento
 
 			' A null column leaves the matching info field unassigned rather than copying a
 			' value.
-			If Me.IsColumnNull(ColumnNames.Id_idc) Then
-				SetColumnNull(ColumnNames.Id_idc)
-
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Id_idc) Then
 				objIntermediarioDigitalCobCredenciamentoInfo.Id_idc = Me.Id_idc
 
 			End If
 
-			If Me.IsColumnNull(ColumnNames.Chave_idcc) Then
-				SetColumnNull(ColumnNames.Chave_idcc)
-
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Chave_idcc) Then
 				objIntermediarioDigitalCobCredenciamentoInfo.Chave_idcc = Me.Chave_idcc
 
 			End If
 
-			If Me.IsColumnNull(ColumnNames.Valor_idcc) Then
-				SetColumnNull(ColumnNames.Valor_idcc)
-
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Valor_idcc) Then
 				objIntermediarioDigitalCobCredenciamentoInfo.Valor_idcc = Me.Valor_idcc
 
 			End If

@@ -2194,17 +2194,13 @@ End Function
 		
 			' When the column is null, the info object's Qtde_pedsi is left at its default instead
 			' of being assigned. The same applies to ItemContrato_PedSi below.
-			If MyBase.IsColumnNull("Qtde_pedsi") Then
-				MyBase.SetColumnNull(ColumnNames.Qtde_pedsi)
-			Else
+			If Not MyBase.IsColumnNull("Qtde_pedsi") Then
 			    objItemPedSIInfo.Qtde_pedsi = Me.Qtde_pedsi
 			End If
 		
 			objItemPedSIInfo.Num_PedSi = Me.Num_PedSi
 		
-			If MyBase.IsColumnNull("ItemContrato_PedSi") Then
-				MyBase.SetColumnNull(ColumnNames.ItemContrato_PedSi)
-			Else
+			If Not MyBase.IsColumnNull("ItemContrato_PedSi") Then
 			    objItemPedSIInfo.ItemContrato_PedSi = Me.ItemContrato_PedSi
 			End If
 		

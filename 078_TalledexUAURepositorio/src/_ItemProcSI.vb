@@ -2571,9 +2571,7 @@ Public MustInherit Class _ItemProcSI
             objItemProcSIInfo.Preco_itsi = Me.Preco_itsi
             ' When the column is NULL, the info's Porc_itsi is left unassigned. This mirrors the
             ' NULL handling for the same column in AddNew.
-            If Me.IsColumnNull("Porc_itsi") Then
-                Me.SetColumnNull("Porc_itsi")
-            Else
+            If Not Me.IsColumnNull("Porc_itsi") Then
                 objItemProcSIInfo.Porc_itsi = Me.Porc_itsi
             End If
             objItemProcSIInfo.ValDesconto_itsi = Me.ValDesconto_itsi

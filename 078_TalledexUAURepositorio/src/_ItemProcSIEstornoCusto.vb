@@ -2725,39 +2725,27 @@ Public MustInherit Class _ItemProcSIEstornoCusto
 
 			' When the column is null, nothing is assigned to the Info, which keeps its
 			' default for that field.
-			If Me.IsColumnNull(ColumnNames.TipoAcresDesc_itest) Then
-				Me.SetColumnNull(ColumnNames.TipoAcresDesc_itest)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.TipoAcresDesc_itest) Then
 				objInfo.TipoAcresDesc_itest = Me.TipoAcresDesc_itest
 			End If
 
-			If Me.IsColumnNull(ColumnNames.NumeroAcrescDesc_itest) Then
-				Me.SetColumnNull(ColumnNames.NumeroAcrescDesc_itest)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumeroAcrescDesc_itest) Then
 				objInfo.NumeroAcrescDesc_itest = Me.NumeroAcrescDesc_itest
 			End If
 
-			If Me.IsColumnNull(ColumnNames.NumParcAcrescDesc_itest) Then
-				Me.SetColumnNull(ColumnNames.NumParcAcrescDesc_itest)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumParcAcrescDesc_itest) Then
 				objInfo.NumParcAcrescDesc_itest = Me.NumParcAcrescDesc_itest
 			End If
 
-			If Me.IsColumnNull(ColumnNames.NumContAcrescDesc_itest) Then
-				Me.SetColumnNull(ColumnNames.NumContAcrescDesc_itest)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumContAcrescDesc_itest) Then
 				objInfo.NumContAcrescDesc_itest = Me.NumContAcrescDesc_itest
 			End If
 
-			If Me.IsColumnNull(ColumnNames.NumContParc_itest) Then
-				Me.SetColumnNull(ColumnNames.NumContParc_itest)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumContParc_itest) Then
 				objInfo.NumContParc_itest = Me.NumContParc_itest
 			End If
 
-			If Me.IsColumnNull(ColumnNames.NumParc_itest) Then
-				Me.SetColumnNull(ColumnNames.NumParc_itest)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumParc_itest) Then
 				objInfo.NumParc_itest = Me.NumParc_itest
 			End If
 

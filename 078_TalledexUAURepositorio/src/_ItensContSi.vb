@@ -1426,9 +1426,7 @@ Public MustInherit Class _ItensContSi
             objetoRetorno.ContratoPl_ItSi = ContratoPl_ItSi
             objetoRetorno.Porc_ItSi = Porc_ItSi
             ' When Total_ItSi is null, the returned object's Total_ItSi is left unassigned.
-            If Me.IsColumnNull("Total_ItSi") Then
-            Me.SetColumnNull("Total_ItSi")
-            Else
+            If Not Me.IsColumnNull("Total_ItSi") Then
             objetoRetorno.Total_ItSi = Total_ItSi
 
             End If

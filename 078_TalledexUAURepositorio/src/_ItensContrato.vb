@@ -2398,57 +2398,39 @@ Inherits SqlClientEntity
 			retornoInfo.Item_itens = Me.Item_itens
 			
 			' For a null column, the matching info field is left unassigned.
-			If me.IsColumnNull("Serv_itens") Then
-				SetColumnNull("Serv_itens")
-			Else
+			If Not me.IsColumnNull("Serv_itens") Then
 				retornoInfo.Serv_itens = Me.Serv_itens
 			End If
 			
-			If me.IsColumnNull("Descr_itens") Then
-				SetColumnNull("Descr_itens")
-			Else
+			If Not me.IsColumnNull("Descr_itens") Then
 				retornoInfo.Descr_itens = Me.Descr_itens
 			End If
 			
-			If me.IsColumnNull("Unid_itens") Then
-				SetColumnNull("Unid_itens")
-			Else
+			If Not me.IsColumnNull("Unid_itens") Then
 				retornoInfo.Unid_itens = Me.Unid_itens
 			End If
 			
-			If me.IsColumnNull("Qtde_itens") Then
-				SetColumnNull("Qtde_itens")
-			Else
+			If Not me.IsColumnNull("Qtde_itens") Then
 				retornoInfo.Qtde_itens = Me.Qtde_itens
 			End If
 			
-			If me.IsColumnNull("Preco_itens") Then
-				SetColumnNull("Preco_itens")
-			Else
+			If Not me.IsColumnNull("Preco_itens") Then
 				retornoInfo.Preco_itens = Me.Preco_itens
 			End If
 			
-			If me.IsColumnNull("Origem_itens") Then
-				SetColumnNull("Origem_itens")
-			Else
+			If Not me.IsColumnNull("Origem_itens") Then
 				retornoInfo.Origem_itens = Me.Origem_itens
 			End If
 			
-			If me.IsColumnNull("Reaj_itens") Then
-				SetColumnNull("Reaj_itens")
-			Else
+			If Not me.IsColumnNull("Reaj_itens") Then
 				retornoInfo.Reaj_itens = Me.Reaj_itens
 			End If
 			
-			If me.IsColumnNull("Cap_itens") Then
-				SetColumnNull("Cap_itens")
-			Else
+			If Not me.IsColumnNull("Cap_itens") Then
 				retornoInfo.Cap_itens = Me.Cap_itens
 			End If
 			
-			If me.IsColumnNull("Categ_itens") Then
-				SetColumnNull("Categ_itens")
-			Else
+			If Not me.IsColumnNull("Categ_itens") Then
 				retornoInfo.Categ_itens = Me.Categ_itens
 			End If
 			

@@ -964,49 +964,31 @@ Public MustInherit Class _ItensContratoHist
                
                                                                         ' For a null column the matching Info field is left
                                                                         ' at its default.
-                                                                        If  MyBase.IsColumnNull(ColumnNames.Serv_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Serv_itensHist)
-                Else
+                                                                        If Not MyBase.IsColumnNull(ColumnNames.Serv_itensHist) Then
                                                                                 objItensContratoHistInfo.Serv_itensHist = Serv_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Descr_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Descr_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Descr_itensHist) Then
                                                                                 objItensContratoHistInfo.Descr_itensHist = Descr_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Unid_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Unid_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Unid_itensHist) Then
                                                                                 objItensContratoHistInfo.Unid_itensHist = Unid_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Qtde_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Qtde_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Qtde_itensHist) Then
                                                                                 objItensContratoHistInfo.Qtde_itensHist = Qtde_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Preco_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Preco_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Preco_itensHist) Then
                                                                                 objItensContratoHistInfo.Preco_itensHist = Preco_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Origem_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Origem_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Origem_itensHist) Then
                                                                                 objItensContratoHistInfo.Origem_itensHist = Origem_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Reaj_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Reaj_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Reaj_itensHist) Then
                                                                                 objItensContratoHistInfo.Reaj_itensHist = Reaj_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Cap_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Cap_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Cap_itensHist) Then
                                                                                 objItensContratoHistInfo.Cap_itensHist = Cap_itensHist
                                                                                 End If
-                                                                                If  MyBase.IsColumnNull(ColumnNames.Categ_itensHist) Then
-                    MyBase.SetColumnNull(ColumnNames.Categ_itensHist)
-                Else
+                                                                                If Not MyBase.IsColumnNull(ColumnNames.Categ_itensHist) Then
                                                                                 objItensContratoHistInfo.Categ_itensHist = Categ_itensHist
                                                                                 End If
                                                                                 ' These two fields are copied without a null check.

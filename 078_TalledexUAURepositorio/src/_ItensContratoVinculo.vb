@@ -1450,29 +1450,19 @@ Public MustInherit Class _ItensContratoVinculo
             objItensContratoVinculoInfo.Num_icv = Me.Num_icv
             ' A null column is left unset on the info, so the info keeps its own default for
             ' that column.
-            If IsColumnNull(CType("Empresa_icv", String)) Then
-                Me.SetColumnNull(CType("Empresa_icv", String))
-            Else
+            If Not IsColumnNull(CType("Empresa_icv", String)) Then
                 objItensContratoVinculoInfo.Empresa_icv = Me.Empresa_icv
             End If
-            If IsColumnNull(CType("Contrato_icv", String)) Then
-                Me.SetColumnNull(CType("Contrato_icv", String))
-            Else
+            If Not IsColumnNull(CType("Contrato_icv", String)) Then
                 objItensContratoVinculoInfo.Contrato_icv = Me.Contrato_icv
             End If
-            If IsColumnNull(CType("ItemMat_icv", String)) Then
-                Me.SetColumnNull(CType("ItemMat_icv", String))
-            Else
+            If Not IsColumnNull(CType("ItemMat_icv", String)) Then
                 objItensContratoVinculoInfo.ItemMat_icv = Me.ItemMat_icv
             End If
-            If IsColumnNull(CType("ItemServ_icv", String)) Then
-                Me.SetColumnNull(CType("ItemServ_icv", String))
-            Else
+            If Not IsColumnNull(CType("ItemServ_icv", String)) Then
                 objItensContratoVinculoInfo.ItemServ_icv = Me.ItemServ_icv
             End If
-            If IsColumnNull(CType("UsrCad_icv", String)) Then
-                Me.SetColumnNull(CType("UsrCad_icv", String))
-            Else
+            If Not IsColumnNull(CType("UsrCad_icv", String)) Then
                 objItensContratoVinculoInfo.UsrCad_icv = Me.UsrCad_icv
             End If
             ' DataCad_icv is copied without a null check, matching the rule enforced by

@@ -1537,9 +1537,7 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 		objItensControleFisicoOrcamentoInfo.Num_icfo = Me.Num_icfo
 		' For a column that is null in the row, the matching info field is left at its default,
 		' and no value is read through the typed property.
-		If Me.IsColumnNull("NumIabc_icfo") Then
-			Me.SetColumnNull("NumIabc_icfo")
-		Else
+		If Not Me.IsColumnNull("NumIabc_icfo") Then
 			objItensControleFisicoOrcamentoInfo.NumIabc_icfo = Me.NumIabc_icfo
 		End If
 			objItensControleFisicoOrcamentoInfo.NumCfo_icfo = Me.NumCfo_icfo
@@ -1548,26 +1546,18 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 			objItensControleFisicoOrcamentoInfo.Quem_icfo = Me.Quem_icfo
 			objItensControleFisicoOrcamentoInfo.QuantidadeEmPedido_icfo = Me.QuantidadeEmPedido_icfo
 			objItensControleFisicoOrcamentoInfo.QuantidadeComprasRealizadas_icfo = Me.QuantidadeComprasRealizadas_icfo
-		If Me.IsColumnNull("DataAlteracaoVinculo_icfo") Then
-			Me.SetColumnNull("DataAlteracaoVinculo_icfo")
-		Else
+		If Not Me.IsColumnNull("DataAlteracaoVinculo_icfo") Then
 			objItensControleFisicoOrcamentoInfo.DataAlteracaoVinculo_icfo = Me.DataAlteracaoVinculo_icfo
 		End If
-		If Me.IsColumnNull("QuemAlterou_icfo") Then
-			Me.SetColumnNull("QuemAlterou_icfo")
-		Else
+		If Not Me.IsColumnNull("QuemAlterou_icfo") Then
 			objItensControleFisicoOrcamentoInfo.QuemAlterou_icfo = Me.QuemAlterou_icfo
 		End If
-		If Me.IsColumnNull("NumJusPadrao_icfo") Then
-			Me.SetColumnNull("NumJusPadrao_icfo")
-		Else
+		If Not Me.IsColumnNull("NumJusPadrao_icfo") Then
 			objItensControleFisicoOrcamentoInfo.NumJusPadrao_icfo = Me.NumJusPadrao_icfo
 		End If
 			objItensControleFisicoOrcamentoInfo.QuantidadeEmContrato_icfo = Me.QuantidadeEmContrato_icfo
 			objItensControleFisicoOrcamentoInfo.TipoControle_icfo = Me.TipoControle_icfo
-		If Me.IsColumnNull("Anexos_icfo") Then
-			Me.SetColumnNull("Anexos_icfo")
-		Else
+		If Not Me.IsColumnNull("Anexos_icfo") Then
 			objItensControleFisicoOrcamentoInfo.Anexos_icfo = Me.Anexos_icfo
 		End If
 		End If

@@ -2104,28 +2104,20 @@ Public MustInherit Class _ItensCotComparativos_temp
             objItensCotComparativos_tempInfo.InsServ_CompTemp = Me.InsServ_CompTemp
             ' A null supplier code leaves the info's field unset, and the same applies to the
             ' other three codes below.
-            If Me.IsColumnNull("CodFornMin_CompTemp") Then
-                Me.SetColumnNull("CodFornMin_CompTemp")
-            Else
+            If Not Me.IsColumnNull("CodFornMin_CompTemp") Then
                 objItensCotComparativos_tempInfo.CodFornMin_CompTemp = Me.CodFornMin_CompTemp
             End If
             objItensCotComparativos_tempInfo.PrecoMin_CompTemp = Me.PrecoMin_CompTemp
-            If Me.IsColumnNull("CodFornMeta_CompTemp") Then
-                Me.SetColumnNull("CodFornMeta_CompTemp")
-            Else
+            If Not Me.IsColumnNull("CodFornMeta_CompTemp") Then
                 objItensCotComparativos_tempInfo.CodFornMeta_CompTemp = Me.CodFornMeta_CompTemp
             End If
             objItensCotComparativos_tempInfo.PrecoMeta_CompTemp = Me.PrecoMeta_CompTemp
-            If Me.IsColumnNull("CodFornFat_CompTemp") Then
-                Me.SetColumnNull("CodFornFat_CompTemp")
-            Else
+            If Not Me.IsColumnNull("CodFornFat_CompTemp") Then
                 objItensCotComparativos_tempInfo.CodFornFat_CompTemp = Me.CodFornFat_CompTemp
             End If
             objItensCotComparativos_tempInfo.PrecoFat_CompTemp = Me.PrecoFat_CompTemp
             objItensCotComparativos_tempInfo.PrecoMinGeral_CompTemp = Me.PrecoMinGeral_CompTemp
-            If Me.IsColumnNull("CodFornMinGeral_CompTemp") Then
-                Me.SetColumnNull("CodFornMinGeral_CompTemp")
-            Else
+            If Not Me.IsColumnNull("CodFornMinGeral_CompTemp") Then
                 objItensCotComparativos_tempInfo.CodFornMinGeral_CompTemp = Me.CodFornMinGeral_CompTemp
             End If
 

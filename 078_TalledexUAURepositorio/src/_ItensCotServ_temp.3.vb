@@ -483,29 +483,20 @@ objItensCotServ_tempInfoFilter.Serv_ServTemp = objItensCotServ_tempInfo.Serv_Ser
 				objItensCotServ_tempInfo.Obra_ServTemp = Me.Obra_ServTemp
 				objItensCotServ_tempInfo.NumPedido_ServTemp = Me.NumPedido_ServTemp
 				objItensCotServ_tempInfo.Serv_ServTemp = Me.Serv_ServTemp
-				' A null column leaves the matching info field unassigned. The SetColumnNull calls
-				' in this method act on this entity's own row, not on the returned object.
-				If MyBase.IsColumnNull("Cotacao_ServTemp") Then
-					MyBase.SetColumnNull("Cotacao_ServTemp")
-				Else
+				' A null column leaves the matching info field unassigned.
+				If Not MyBase.IsColumnNull("Cotacao_ServTemp") Then
 					objItensCotServ_tempInfo.Cotacao_ServTemp = Me.Cotacao_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Unid_ServTemp") Then
-					MyBase.SetColumnNull("Unid_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Unid_ServTemp") Then
 					objItensCotServ_tempInfo.Unid_ServTemp = Me.Unid_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Qtde_ServTemp") Then
-					MyBase.SetColumnNull("Qtde_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Qtde_ServTemp") Then
 					objItensCotServ_tempInfo.Qtde_ServTemp = Me.Qtde_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("QtdeCot_ServTemp") Then
-					MyBase.SetColumnNull("QtdeCot_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("QtdeCot_ServTemp") Then
 					objItensCotServ_tempInfo.QtdeCot_ServTemp = Me.QtdeCot_ServTemp
 				End If
 
@@ -513,167 +504,113 @@ objItensCotServ_tempInfoFilter.Serv_ServTemp = objItensCotServ_tempInfo.Serv_Ser
 				' same way AddNew treats them.
 				objItensCotServ_tempInfo.Estagio_ServTemp = Me.Estagio_ServTemp
 				objItensCotServ_tempInfo.Confirmado_ServTemp = Me.Confirmado_ServTemp
-				If MyBase.IsColumnNull("QuemConf_ServTemp") Then
-					MyBase.SetColumnNull("QuemConf_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("QuemConf_ServTemp") Then
 					objItensCotServ_tempInfo.QuemConf_ServTemp = Me.QuemConf_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("PrecoOrc_ServTemp") Then
-					MyBase.SetColumnNull("PrecoOrc_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("PrecoOrc_ServTemp") Then
 					objItensCotServ_tempInfo.PrecoOrc_ServTemp = Me.PrecoOrc_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("DataConf_ServTemp") Then
-					MyBase.SetColumnNull("DataConf_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("DataConf_ServTemp") Then
 					objItensCotServ_tempInfo.DataConf_ServTemp = Me.DataConf_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Obs_ServTemp") Then
-					MyBase.SetColumnNull("Obs_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Obs_ServTemp") Then
 					objItensCotServ_tempInfo.Obs_ServTemp = Me.Obs_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Cotada_ServTemp") Then
-					MyBase.SetColumnNull("Cotada_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Cotada_ServTemp") Then
 					objItensCotServ_tempInfo.Cotada_ServTemp = Me.Cotada_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Data_ServTemp") Then
-					MyBase.SetColumnNull("Data_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Data_ServTemp") Then
 					objItensCotServ_tempInfo.Data_ServTemp = Me.Data_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("QuemAlt_ServTemp") Then
-					MyBase.SetColumnNull("QuemAlt_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("QuemAlt_ServTemp") Then
 					objItensCotServ_tempInfo.QuemAlt_ServTemp = Me.QuemAlt_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("DataAlt_ServTemp") Then
-					MyBase.SetColumnNull("DataAlt_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("DataAlt_ServTemp") Then
 					objItensCotServ_tempInfo.DataAlt_ServTemp = Me.DataAlt_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Origem_ServTemp") Then
-					MyBase.SetColumnNull("Origem_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Origem_ServTemp") Then
 					objItensCotServ_tempInfo.Origem_ServTemp = Me.Origem_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("NumOrca_ServTemp") Then
-					MyBase.SetColumnNull("NumOrca_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("NumOrca_ServTemp") Then
 					objItensCotServ_tempInfo.NumOrca_ServTemp = Me.NumOrca_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("ItemOrca_ServTemp") Then
-					MyBase.SetColumnNull("ItemOrca_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("ItemOrca_ServTemp") Then
 					objItensCotServ_tempInfo.ItemOrca_ServTemp = Me.ItemOrca_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("ItemPl_ServTemp") Then
-					MyBase.SetColumnNull("ItemPl_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("ItemPl_ServTemp") Then
 					objItensCotServ_tempInfo.ItemPl_ServTemp = Me.ItemPl_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("MesPl_ServTemp") Then
-					MyBase.SetColumnNull("MesPl_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("MesPl_ServTemp") Then
 					objItensCotServ_tempInfo.MesPl_ServTemp = Me.MesPl_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("ProdPl_ServTemp") Then
-					MyBase.SetColumnNull("ProdPl_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("ProdPl_ServTemp") Then
 					objItensCotServ_tempInfo.ProdPl_ServTemp = Me.ProdPl_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("ContratoPl_ServTemp") Then
-					MyBase.SetColumnNull("ContratoPl_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("ContratoPl_ServTemp") Then
 					objItensCotServ_tempInfo.ContratoPl_ServTemp = Me.ContratoPl_ServTemp
 				End If
 
 				objItensCotServ_tempInfo.ItemPed_ServTemp = Me.ItemPed_ServTemp
-				If MyBase.IsColumnNull("UsrDel_Servtemp") Then
-					MyBase.SetColumnNull("UsrDel_Servtemp")
-				Else
+				If Not MyBase.IsColumnNull("UsrDel_Servtemp") Then
 					objItensCotServ_tempInfo.UsrDel_Servtemp = Me.UsrDel_Servtemp
 				End If
 
-				If MyBase.IsColumnNull("DataDel_Servtemp") Then
-					MyBase.SetColumnNull("DataDel_Servtemp")
-				Else
+				If Not MyBase.IsColumnNull("DataDel_Servtemp") Then
 					objItensCotServ_tempInfo.DataDel_Servtemp = Me.DataDel_Servtemp
 				End If
 
 				objItensCotServ_tempInfo.Excluido_Servtemp = Me.Excluido_Servtemp
-				If MyBase.IsColumnNull("Cap_ServTemp") Then
-					MyBase.SetColumnNull("Cap_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Cap_ServTemp") Then
 					objItensCotServ_tempInfo.Cap_ServTemp = Me.Cap_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Anexos_ServTemp") Then
-					MyBase.SetColumnNull("Anexos_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Anexos_ServTemp") Then
 					objItensCotServ_tempInfo.Anexos_ServTemp = Me.Anexos_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Anexo_ServTemp") Then
-					MyBase.SetColumnNull("Anexo_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Anexo_ServTemp") Then
 					objItensCotServ_tempInfo.Anexo_ServTemp = Me.Anexo_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Contrato_ServTemp") Then
-					MyBase.SetColumnNull("Contrato_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Contrato_ServTemp") Then
 					objItensCotServ_tempInfo.Contrato_ServTemp = Me.Contrato_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("NumAditivo_ServTemp") Then
-					MyBase.SetColumnNull("NumAditivo_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("NumAditivo_ServTemp") Then
 					objItensCotServ_tempInfo.NumAditivo_ServTemp = Me.NumAditivo_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("DtInicio_ServTemp") Then
-					MyBase.SetColumnNull("DtInicio_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("DtInicio_ServTemp") Then
 					objItensCotServ_tempInfo.DtInicio_ServTemp = Me.DtInicio_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("DtInicioOrig_ServTemp") Then
-					MyBase.SetColumnNull("DtInicioOrig_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("DtInicioOrig_ServTemp") Then
 					objItensCotServ_tempInfo.DtInicioOrig_ServTemp = Me.DtInicioOrig_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("CategMovFin_ServTemp") Then
-					MyBase.SetColumnNull("CategMovFin_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("CategMovFin_ServTemp") Then
 					objItensCotServ_tempInfo.CategMovFin_ServTemp = Me.CategMovFin_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("Especificacao_ServTemp") Then
-					MyBase.SetColumnNull("Especificacao_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("Especificacao_ServTemp") Then
 					objItensCotServ_tempInfo.Especificacao_ServTemp = Me.Especificacao_ServTemp
 				End If
 
-				If MyBase.IsColumnNull("TipoFrete_ServTemp") Then
-					MyBase.SetColumnNull("TipoFrete_ServTemp")
-				Else
+				If Not MyBase.IsColumnNull("TipoFrete_ServTemp") Then
 					objItensCotServ_tempInfo.TipoFrete_ServTemp = Me.TipoFrete_ServTemp
 				End If
 		End If

@@ -78,51 +78,51 @@ Partial Public MustInherit Class _ItensCot_temp
             ' A null column leaves the info field at its type's default (Nothing for reference
             ' types). Callers cannot tell a null column from a stored default by looking at the
             ' object alone.
-            If Me.IsColumnNull("Categ_temp") Then Me.SetColumnNull("Categ_temp") Else objItensCot_temp.Categ_temp = Me.Categ_temp
-            If Me.IsColumnNull("Cotada_temp") Then Me.SetColumnNull("Cotada_temp") Else objItensCot_temp.Cotada_temp = Me.Cotada_temp
-            If Me.IsColumnNull("Capins_temp") Then Me.SetColumnNull("Capins_temp") Else objItensCot_temp.Capins_temp = Me.Capins_temp
-            If Me.IsColumnNull("Qtde_temp") Then Me.SetColumnNull("Qtde_temp") Else objItensCot_temp.Qtde_temp = Me.Qtde_temp
+            If Not Me.IsColumnNull("Categ_temp") Then objItensCot_temp.Categ_temp = Me.Categ_temp
+            If Not Me.IsColumnNull("Cotada_temp") Then objItensCot_temp.Cotada_temp = Me.Cotada_temp
+            If Not Me.IsColumnNull("Capins_temp") Then objItensCot_temp.Capins_temp = Me.Capins_temp
+            If Not Me.IsColumnNull("Qtde_temp") Then objItensCot_temp.Qtde_temp = Me.Qtde_temp
             ' Copied without a null check, unlike the columns handled with IsColumnNull.
             objItensCot_temp.QtdeCot_temp = Me.QtdeCot_temp
             objItensCot_temp.Estagio_temp = Me.Estagio_temp
             objItensCot_temp.Confirmado_temp = Me.Confirmado_temp
-            If Me.IsColumnNull("QuemConf_temp") Then Me.SetColumnNull("QuemConf_temp") Else objItensCot_temp.QuemConf_temp = Me.QuemConf_temp
-            If Me.IsColumnNull("Preco_temp") Then Me.SetColumnNull("Preco_temp") Else objItensCot_temp.Preco_temp = Me.Preco_temp
-            If Me.IsColumnNull("DataConf_temp") Then Me.SetColumnNull("DataConf_temp") Else objItensCot_temp.DataConf_temp = Me.DataConf_temp
-            If Me.IsColumnNull("OBS_temp") Then Me.SetColumnNull("OBS_temp") Else objItensCot_temp.OBS_temp = Me.OBS_temp
-            If Me.IsColumnNull("Data_temp") Then Me.SetColumnNull("Data_temp") Else objItensCot_temp.Data_temp = Me.Data_temp
-            If Me.IsColumnNull("DtEntrega_temp") Then Me.SetColumnNull("DtEntrega_temp") Else objItensCot_temp.DtEntrega_temp = Me.DtEntrega_temp
+            If Not Me.IsColumnNull("QuemConf_temp") Then objItensCot_temp.QuemConf_temp = Me.QuemConf_temp
+            If Not Me.IsColumnNull("Preco_temp") Then objItensCot_temp.Preco_temp = Me.Preco_temp
+            If Not Me.IsColumnNull("DataConf_temp") Then objItensCot_temp.DataConf_temp = Me.DataConf_temp
+            If Not Me.IsColumnNull("OBS_temp") Then objItensCot_temp.OBS_temp = Me.OBS_temp
+            If Not Me.IsColumnNull("Data_temp") Then objItensCot_temp.Data_temp = Me.Data_temp
+            If Not Me.IsColumnNull("DtEntrega_temp") Then objItensCot_temp.DtEntrega_temp = Me.DtEntrega_temp
             objItensCot_temp.Estoque_temp = Me.Estoque_temp
-            If Me.IsColumnNull("Unid_temp") Then Me.SetColumnNull("Unid_temp") Else objItensCot_temp.Unid_temp = Me.Unid_temp
-            If Me.IsColumnNull("ObraFisc_temp") Then Me.SetColumnNull("ObraFisc_temp") Else objItensCot_temp.ObraFisc_temp = Me.ObraFisc_temp
+            If Not Me.IsColumnNull("Unid_temp") Then objItensCot_temp.Unid_temp = Me.Unid_temp
+            If Not Me.IsColumnNull("ObraFisc_temp") Then objItensCot_temp.ObraFisc_temp = Me.ObraFisc_temp
             objItensCot_temp.NumPedido_temp = Me.NumPedido_temp
-            If Me.IsColumnNull("PrecoOrc_temp") Then Me.SetColumnNull("PrecoOrc_temp") Else objItensCot_temp.PrecoOrc_temp = Me.PrecoOrc_temp
-            If Me.IsColumnNull("QuemAlt_temp") Then Me.SetColumnNull("QuemAlt_temp") Else objItensCot_temp.QuemAlt_temp = Me.QuemAlt_temp
-            If Me.IsColumnNull("DataAlt_temp") Then Me.SetColumnNull("DataAlt_temp") Else objItensCot_temp.DataAlt_temp = Me.DataAlt_temp
+            If Not Me.IsColumnNull("PrecoOrc_temp") Then objItensCot_temp.PrecoOrc_temp = Me.PrecoOrc_temp
+            If Not Me.IsColumnNull("QuemAlt_temp") Then objItensCot_temp.QuemAlt_temp = Me.QuemAlt_temp
+            If Not Me.IsColumnNull("DataAlt_temp") Then objItensCot_temp.DataAlt_temp = Me.DataAlt_temp
             objItensCot_temp.ItemPed_Temp = Me.ItemPed_Temp
-            If Me.IsColumnNull("DtEntregaOrig_temp") Then Me.SetColumnNull("DtEntregaOrig_temp") Else objItensCot_temp.DtEntregaOrig_temp = Me.DtEntregaOrig_temp
+            If Not Me.IsColumnNull("DtEntregaOrig_temp") Then objItensCot_temp.DtEntregaOrig_temp = Me.DtEntregaOrig_temp
             objItensCot_temp.EstoqueOrig_temp = Me.EstoqueOrig_temp
-            If Me.IsColumnNull("NumContServico_temp") Then Me.SetColumnNull("NumContServico_temp") Else objItensCot_temp.NumContServico_temp = Me.NumContServico_temp
-            If Me.IsColumnNull("UsrDel_temp") Then Me.SetColumnNull("UsrDel_temp") Else objItensCot_temp.UsrDel_temp = Me.UsrDel_temp
-            If Me.IsColumnNull("DataDel_temp") Then Me.SetColumnNull("DataDel_temp") Else objItensCot_temp.DataDel_temp = Me.DataDel_temp
+            If Not Me.IsColumnNull("NumContServico_temp") Then objItensCot_temp.NumContServico_temp = Me.NumContServico_temp
+            If Not Me.IsColumnNull("UsrDel_temp") Then objItensCot_temp.UsrDel_temp = Me.UsrDel_temp
+            If Not Me.IsColumnNull("DataDel_temp") Then objItensCot_temp.DataDel_temp = Me.DataDel_temp
             objItensCot_temp.Excluido_temp = Me.Excluido_temp
-            If Me.IsColumnNull("CodDeprec_Temp") Then Me.SetColumnNull("CodDeprec_Temp") Else objItensCot_temp.CodDeprec_Temp = Me.CodDeprec_Temp
-            If Me.IsColumnNull("Anexos_temp") Then Me.SetColumnNull("Anexos_temp") Else objItensCot_temp.Anexos_temp = Me.Anexos_temp
-            If Me.IsColumnNull("Anexo_temp") Then Me.SetColumnNull("Anexo_temp") Else objItensCot_temp.Anexo_temp = Me.Anexo_temp
-            If Me.IsColumnNull("NumAditivo_Temp") Then Me.SetColumnNull("NumAditivo_Temp") Else objItensCot_temp.NumAditivo_Temp = Me.NumAditivo_Temp
-            If Me.IsColumnNull("Marca_Temp") Then Me.SetColumnNull("Marca_Temp") Else objItensCot_temp.Marca_Temp = Me.Marca_Temp
-            If Me.IsColumnNull("Especificacao_temp") Then Me.SetColumnNull("Especificacao_temp") Else objItensCot_temp.Especificacao_temp = Me.Especificacao_temp
-            If Me.IsColumnNull("PercExtrapolado_temp") Then Me.SetColumnNull("PercExtrapolado_temp") Else objItensCot_temp.PercExtrapolado_temp = Me.PercExtrapolado_temp
-            If Me.IsColumnNull("ValorExtrapolado_temp") Then Me.SetColumnNull("ValorExtrapolado_temp") Else objItensCot_temp.ValorExtrapolado_temp = Me.ValorExtrapolado_temp
-            If Me.IsColumnNull("JustificativaExt_temp") Then Me.SetColumnNull("JustificativaExt_temp") Else objItensCot_temp.JustificativaExt_temp = Me.JustificativaExt_temp
-            If Me.IsColumnNull("CategMovFin_temp") Then Me.SetColumnNull("CategMovFin_temp") Else objItensCot_temp.CategMovFin_temp = Me.CategMovFin_temp
-            If Me.IsColumnNull("PorcIPI_temp") Then Me.SetColumnNull("PorcIPI_temp") Else objItensCot_temp.PorcIPI_temp = Me.PorcIPI_temp
-            If Me.IsColumnNull("ValorIPI_temp") Then Me.SetColumnNull("ValorIPI_temp") Else objItensCot_temp.ValorIPI_temp = Me.ValorIPI_temp
-            If Me.IsColumnNull("PorcICMS_temp") Then Me.SetColumnNull("PorcICMS_temp") Else objItensCot_temp.PorcICMS_temp = Me.PorcICMS_temp
-            If Me.IsColumnNull("ValorICMS_temp") Then Me.SetColumnNull("ValorICMS_temp") Else objItensCot_temp.ValorICMS_temp = Me.ValorICMS_temp
-            If Me.IsColumnNull("PorcDifICMS_temp") Then Me.SetColumnNull("PorcDifICMS_temp") Else objItensCot_temp.PorcDifICMS_temp = Me.PorcDifICMS_temp
-            If Me.IsColumnNull("ValorDifICMS_temp") Then Me.SetColumnNull("ValorDifICMS_temp") Else objItensCot_temp.ValorDifICMS_temp = Me.ValorDifICMS_temp
-            If Me.IsColumnNull("TipoFrete_temp") Then Me.SetColumnNull("TipoFrete_temp") Else objItensCot_temp.TipoFrete_temp = Me.TipoFrete_temp
+            If Not Me.IsColumnNull("CodDeprec_Temp") Then objItensCot_temp.CodDeprec_Temp = Me.CodDeprec_Temp
+            If Not Me.IsColumnNull("Anexos_temp") Then objItensCot_temp.Anexos_temp = Me.Anexos_temp
+            If Not Me.IsColumnNull("Anexo_temp") Then objItensCot_temp.Anexo_temp = Me.Anexo_temp
+            If Not Me.IsColumnNull("NumAditivo_Temp") Then objItensCot_temp.NumAditivo_Temp = Me.NumAditivo_Temp
+            If Not Me.IsColumnNull("Marca_Temp") Then objItensCot_temp.Marca_Temp = Me.Marca_Temp
+            If Not Me.IsColumnNull("Especificacao_temp") Then objItensCot_temp.Especificacao_temp = Me.Especificacao_temp
+            If Not Me.IsColumnNull("PercExtrapolado_temp") Then objItensCot_temp.PercExtrapolado_temp = Me.PercExtrapolado_temp
+            If Not Me.IsColumnNull("ValorExtrapolado_temp") Then objItensCot_temp.ValorExtrapolado_temp = Me.ValorExtrapolado_temp
+            If Not Me.IsColumnNull("JustificativaExt_temp") Then objItensCot_temp.JustificativaExt_temp = Me.JustificativaExt_temp
+            If Not Me.IsColumnNull("CategMovFin_temp") Then objItensCot_temp.CategMovFin_temp = Me.CategMovFin_temp
+            If Not Me.IsColumnNull("PorcIPI_temp") Then objItensCot_temp.PorcIPI_temp = Me.PorcIPI_temp
+            If Not Me.IsColumnNull("ValorIPI_temp") Then objItensCot_temp.ValorIPI_temp = Me.ValorIPI_temp
+            If Not Me.IsColumnNull("PorcICMS_temp") Then objItensCot_temp.PorcICMS_temp = Me.PorcICMS_temp
+            If Not Me.IsColumnNull("ValorICMS_temp") Then objItensCot_temp.ValorICMS_temp = Me.ValorICMS_temp
+            If Not Me.IsColumnNull("PorcDifICMS_temp") Then objItensCot_temp.PorcDifICMS_temp = Me.PorcDifICMS_temp
+            If Not Me.IsColumnNull("ValorDifICMS_temp") Then objItensCot_temp.ValorDifICMS_temp = Me.ValorDifICMS_temp
+            If Not Me.IsColumnNull("TipoFrete_temp") Then objItensCot_temp.TipoFrete_temp = Me.TipoFrete_temp
         End If
         ' Always a new object built from the current record's values.
         Return objItensCot_temp

@@ -1106,59 +1106,37 @@ Public MustInherit Class _ItensCotacao
 			objInfo.CodForn_item = CodForn_item
 			' For a null column the info property is not assigned, so it keeps whatever a new
 			' ItensCotacaoInfo holds.
-			If Me.IsColumnNull("Preco_item") Then
-				Me.SetColumnNull("Preco_item")
-			Else
+			If Not Me.IsColumnNull("Preco_item") Then
 				objInfo.Preco_item = Preco_item
 			End If
-			If Me.IsColumnNull("Status_item") Then
-				Me.SetColumnNull("Status_item")
-			Else
+			If Not Me.IsColumnNull("Status_item") Then
 				objInfo.Status_item = Status_item
 			End If
-			If Me.IsColumnNull("QtdeSolicit_item") Then
-				Me.SetColumnNull("QtdeSolicit_item")
-			Else
+			If Not Me.IsColumnNull("QtdeSolicit_item") Then
 				objInfo.QtdeSolicit_item = QtdeSolicit_item
 			End If
-			If Me.IsColumnNull("QtdeCot_item") Then
-				Me.SetColumnNull("QtdeCot_item")
-			Else
+			If Not Me.IsColumnNull("QtdeCot_item") Then
 				objInfo.QtdeCot_item = QtdeCot_item
 			End If
-			If Me.IsColumnNull("Unid_item") Then
-				Me.SetColumnNull("Unid_item")
-			Else
+			If Not Me.IsColumnNull("Unid_item") Then
 				objInfo.Unid_item = Unid_item
 			End If
-			If Me.IsColumnNull("Marca_item") Then
-				Me.SetColumnNull("Marca_item")
-			Else
+			If Not Me.IsColumnNull("Marca_item") Then
 				objInfo.Marca_item = Marca_item
 			End If
-			If Me.IsColumnNull("Ipi_item") Then
-				Me.SetColumnNull("Ipi_item")
-			Else
+			If Not Me.IsColumnNull("Ipi_item") Then
 				objInfo.Ipi_item = Ipi_item
 			End If
-			If Me.IsColumnNull("NForn_item") Then
-				Me.SetColumnNull("NForn_item")
-			Else
+			If Not Me.IsColumnNull("NForn_item") Then
 				objInfo.NForn_item = NForn_item
 			End If
-			If Me.IsColumnNull("QtdeEnt_cfc") Then
-				Me.SetColumnNull("QtdeEnt_cfc")
-			Else
+			If Not Me.IsColumnNull("QtdeEnt_cfc") Then
 				objInfo.QtdeEnt_cfc = QtdeEnt_cfc
 			End If
-			If Me.IsColumnNull("IntervEnt_cfc") Then
-				Me.SetColumnNull("IntervEnt_cfc")
-			Else
+			If Not Me.IsColumnNull("IntervEnt_cfc") Then
 				objInfo.IntervEnt_cfc = IntervEnt_cfc
 			End If
-			If Me.IsColumnNull("CodMarca_Item") Then
-				Me.SetColumnNull("CodMarca_Item")
-			Else
+			If Not Me.IsColumnNull("CodMarca_Item") Then
 				objInfo.CodMarca_Item = CodMarca_Item
 			End If
 			' These four are read without a null check.

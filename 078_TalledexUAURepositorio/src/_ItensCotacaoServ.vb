@@ -2090,34 +2090,22 @@ Public Function GetInfoData() As ItensCotacaoServInfo
 		info.Serv_ItemServ = Me.Serv_ItemServ
 		info.CodForn_ItemServ = Me.CodForn_ItemServ
 		' A null column leaves the matching info property unassigned.
-		If MyBase.IsColumnNull("Preco_ItemServ") Then
-			MyBase.SetColumnNull( "Preco_ItemServ")
-		Else
+		If Not MyBase.IsColumnNull("Preco_ItemServ") Then
 			info.Preco_ItemServ = Me.Preco_ItemServ
 		End If
-		If MyBase.IsColumnNull("Status_ItemServ") Then
-			MyBase.SetColumnNull( "Status_ItemServ")
-		Else
+		If Not MyBase.IsColumnNull("Status_ItemServ") Then
 			info.Status_ItemServ = Me.Status_ItemServ
 		End If
-		If MyBase.IsColumnNull("QtdeCot_ItemServ") Then
-			MyBase.SetColumnNull( "QtdeCot_ItemServ")
-		Else
+		If Not MyBase.IsColumnNull("QtdeCot_ItemServ") Then
 			info.QtdeCot_ItemServ = Me.QtdeCot_ItemServ
 		End If
-		If MyBase.IsColumnNull("QtdeSolicit_ItemServ") Then
-			MyBase.SetColumnNull( "QtdeSolicit_ItemServ")
-		Else
+		If Not MyBase.IsColumnNull("QtdeSolicit_ItemServ") Then
 			info.QtdeSolicit_ItemServ = Me.QtdeSolicit_ItemServ
 		End If
-		If MyBase.IsColumnNull("Unid_ItemServ") Then
-			MyBase.SetColumnNull( "Unid_ItemServ")
-		Else
+		If Not MyBase.IsColumnNull("Unid_ItemServ") Then
 			info.Unid_ItemServ = Me.Unid_ItemServ
 		End If
-		If MyBase.IsColumnNull("NForn_ItemServ") Then
-			MyBase.SetColumnNull( "NForn_ItemServ")
-		Else
+		If Not MyBase.IsColumnNull("NForn_ItemServ") Then
 			info.NForn_ItemServ = Me.NForn_ItemServ
 		End If
 		' CondPag_ItemServ and ItemCot_ItemServ are copied without a null check, like the key

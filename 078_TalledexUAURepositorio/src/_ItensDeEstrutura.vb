@@ -1016,21 +1016,15 @@ Public MustInherit Class _ItensDeEstrutura
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objItensDeEstruturaInfo.Codigo_cger = Me.Codigo_cger
 
-			If MyBase.IsColumnNull("Desc_cger") Then
-				MyBase.SetColumnNull("Desc_cger")
-			Else
+			If Not MyBase.IsColumnNull("Desc_cger") Then
 				objItensDeEstruturaInfo.Desc_cger = Me.Desc_cger
 			End If
 
-			If MyBase.IsColumnNull("Anexos_Cger") Then
-				MyBase.SetColumnNull("Anexos_Cger")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_Cger") Then
 				objItensDeEstruturaInfo.Anexos_Cger = Me.Anexos_Cger
 			End If
 
-			If MyBase.IsColumnNull("AtInat_cger") Then
-				MyBase.SetColumnNull("AtInat_cger")
-			Else
+			If Not MyBase.IsColumnNull("AtInat_cger") Then
 				objItensDeEstruturaInfo.AtInat_cger = Me.AtInat_cger
 			End If
 

@@ -702,9 +702,7 @@ Public MustInherit Class _ItensDevolucaoMaterial
 			objItensDevolucaoMaterialInfo.Total_idm = Me.Total_idm
 			' When NumProc_idm is NULL in the current row, no value is copied into the info
 			' for it.
-			If (IsColumnNull("NumProc_idm")) Then
-				MyBase.SetColumnNull("NumProc_idm")
-			Else
+			If Not IsColumnNull("NumProc_idm") Then
 				objItensDevolucaoMaterialInfo.NumProc_idm = Me.NumProc_idm
 			End If
 			objItensDevolucaoMaterialInfo.ValDiferenca_idm = Me.ValDiferenca_idm

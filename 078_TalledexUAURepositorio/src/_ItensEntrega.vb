@@ -1366,22 +1366,16 @@ Public MustInherit Class _ItensEntrega
 			objItensEntregaInfo.CondPag_ItensEnt = Me.CondPag_ItensEnt
 			' Null columns are left unassigned on the info object rather than converted to
 			' default values.
-			If MyBase.IsColumnNull(ColumnNames.CodIns_ItensEnt) Then
-				MyBase.SetColumnNull(ColumnNames.CodIns_ItensEnt)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodIns_ItensEnt) Then
 				objItensEntregaInfo.CodIns_ItensEnt = Me.CodIns_ItensEnt
 			End If
 			objItensEntregaInfo.CodForn_ItensEnt = Me.CodForn_ItensEnt
 			objItensEntregaInfo.NumEnt_ItensEnt = Me.NumEnt_ItensEnt
-			If MyBase.IsColumnNull(ColumnNames.Qtde_ItensEnt) Then
-				MyBase.SetColumnNull(ColumnNames.Qtde_ItensEnt)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Qtde_ItensEnt) Then
 				objItensEntregaInfo.Qtde_ItensEnt = Me.Qtde_ItensEnt
 			End If
 			objItensEntregaInfo.Num_ItensEnt = Me.Num_ItensEnt
-			If MyBase.IsColumnNull(ColumnNames.CodServ_ItensEnt) Then
-				MyBase.SetColumnNull(ColumnNames.CodServ_ItensEnt)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CodServ_ItensEnt) Then
 				objItensEntregaInfo.CodServ_ItensEnt = Me.CodServ_ItensEnt
 			End If
 

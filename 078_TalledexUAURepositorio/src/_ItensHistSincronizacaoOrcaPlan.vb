@@ -3127,14 +3127,10 @@ Public MustInherit Class _ItensHistSincronizacaoOrcaPlan
 			objItensHistSincronizacaoOrcaPlanInfo.ProdEqOrca_ihsop = Me.ProdEqOrca_ihsop
 			' A NULL date is not read through the DateTime getter and is left unset on the
 			' returned info.
-			If Me.IsColumnNull(ColumnNames.DiniOrca_ihsop) Then
-				Me.SetColumnNull(ColumnNames.DiniOrca_ihsop)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DiniOrca_ihsop) Then
 				objItensHistSincronizacaoOrcaPlanInfo.DiniOrca_ihsop = Me.DiniOrca_ihsop
 			End If
-			If Me.IsColumnNull(ColumnNames.DfimOrca_ihsop) Then
-				Me.SetColumnNull(ColumnNames.DfimOrca_ihsop)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DfimOrca_ihsop) Then
 				objItensHistSincronizacaoOrcaPlanInfo.DfimOrca_ihsop = Me.DfimOrca_ihsop
 			End If
 			objItensHistSincronizacaoOrcaPlanInfo.ProdutoPL_ihsop = Me.ProdutoPL_ihsop

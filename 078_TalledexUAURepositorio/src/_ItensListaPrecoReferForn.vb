@@ -1113,15 +1113,11 @@ Public MustInherit Class _ItensListaPrecoReferForn
 
         ' For a null column the info field is left unassigned rather than receiving a converted
         ' value.
-        If MyBase.IsColumnNull("Preco_ilprf") Then
-            MyBase.SetColumnNull("Preco_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("Preco_ilprf") Then
             info.Preco_ilprf = Me.Preco_ilprf
         End If
 
-        If MyBase.IsColumnNull("DataCot_ilprf") Then
-            MyBase.SetColumnNull("DataCot_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("DataCot_ilprf") Then
             info.DataCot_ilprf = Me.DataCot_ilprf
         End If
 
@@ -1130,69 +1126,47 @@ Public MustInherit Class _ItensListaPrecoReferForn
         info.Data_ilprf = Me.Data_ilprf
         info.UsrAlt_ilprf = Me.UsrAlt_ilprf
 
-        If MyBase.IsColumnNull("QtdeMinima_ilprf") Then
-            MyBase.SetColumnNull("QtdeMinima_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("QtdeMinima_ilprf") Then
             info.QtdeMinima_ilprf = Me.QtdeMinima_ilprf
         End If
 
-        If MyBase.IsColumnNull("Multiplo_ilprf") Then
-            MyBase.SetColumnNull("Multiplo_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("Multiplo_ilprf") Then
             info.Multiplo_ilprf = Me.Multiplo_ilprf
         End If
 
-        If MyBase.IsColumnNull("DiasEntrega_ilprf") Then
-            MyBase.SetColumnNull("DiasEntrega_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("DiasEntrega_ilprf") Then
             info.DiasEntrega_ilprf = Me.DiasEntrega_ilprf
         End If
 
-        If MyBase.IsColumnNull("TipoFrete_ilprf") Then
-            MyBase.SetColumnNull("TipoFrete_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("TipoFrete_ilprf") Then
             info.TipoFrete_ilprf = Me.TipoFrete_ilprf
         End If
 
-        If MyBase.IsColumnNull("Observacao_ilprf") Then
-            MyBase.SetColumnNull("Observacao_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("Observacao_ilprf") Then
             info.Observacao_ilprf = Me.Observacao_ilprf
         End If
 
-        If MyBase.IsColumnNull("PorcIPI_ilprf") Then
-            MyBase.SetColumnNull("PorcIPI_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("PorcIPI_ilprf") Then
             info.PorcIPI_ilprf = Me.PorcIPI_ilprf
         End If
 
-        If MyBase.IsColumnNull("ValorIPI_ilprf") Then
-            MyBase.SetColumnNull("ValorIPI_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("ValorIPI_ilprf") Then
             info.ValorIPI_ilprf = Me.ValorIPI_ilprf
         End If
 
-        If MyBase.IsColumnNull("PorcICMS_ilprf") Then
-            MyBase.SetColumnNull("PorcICMS_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("PorcICMS_ilprf") Then
             info.PorcICMS_ilprf = Me.PorcICMS_ilprf
         End If
 
-        If MyBase.IsColumnNull("ValorICMS_ilprf") Then
-            MyBase.SetColumnNull("ValorICMS_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("ValorICMS_ilprf") Then
             info.ValorICMS_ilprf = Me.ValorICMS_ilprf
         End If
 
-        If MyBase.IsColumnNull("PorcDifICMS_ilprf") Then
-            MyBase.SetColumnNull("PorcDifICMS_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("PorcDifICMS_ilprf") Then
             info.PorcDifICMS_ilprf = Me.PorcDifICMS_ilprf
         End If
 
-        If MyBase.IsColumnNull("ValorDifICMS_ilprf") Then
-            MyBase.SetColumnNull("ValorDifICMS_ilprf")
-        Else
+        If Not MyBase.IsColumnNull("ValorDifICMS_ilprf") Then
             info.ValorDifICMS_ilprf = Me.ValorDifICMS_ilprf
         End If
 

@@ -1035,39 +1035,25 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objItensListaPrecoReferFornFinalInfo.Num_ilprff = Me.Num_ilprff
 			objItensListaPrecoReferFornFinalInfo.NumIlprf_ilprff = Me.NumIlprf_ilprff
-			If Me.IsColumnNull(ColumnNames.PorcIPI_ilprff) Then
-				Me.SetColumnNull(ColumnNames.PorcIPI_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PorcIPI_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.PorcIPI_ilprff = Me.PorcIPI_ilprff
 			End If
-			If Me.IsColumnNull(ColumnNames.ValorIPI_ilprff) Then
-				Me.SetColumnNull(ColumnNames.ValorIPI_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValorIPI_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.ValorIPI_ilprff = Me.ValorIPI_ilprff
 			End If
-			If Me.IsColumnNull(ColumnNames.PorcICMS_ilprff) Then
-				Me.SetColumnNull(ColumnNames.PorcICMS_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PorcICMS_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.PorcICMS_ilprff = Me.PorcICMS_ilprff
 			End If
-			If Me.IsColumnNull(ColumnNames.ValorICMS_ilprff) Then
-				Me.SetColumnNull(ColumnNames.ValorICMS_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValorICMS_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.ValorICMS_ilprff = Me.ValorICMS_ilprff
 			End If
-			If Me.IsColumnNull(ColumnNames.PorcDifICMS_ilprff) Then
-				Me.SetColumnNull(ColumnNames.PorcDifICMS_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PorcDifICMS_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.PorcDifICMS_ilprff = Me.PorcDifICMS_ilprff
 			End If
-			If Me.IsColumnNull(ColumnNames.ValorDifICMS_ilprff) Then
-				Me.SetColumnNull(ColumnNames.ValorDifICMS_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValorDifICMS_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.ValorDifICMS_ilprff = Me.ValorDifICMS_ilprff
 			End If
-			If Me.IsColumnNull(ColumnNames.PrecoFinal_ilprff) Then
-				Me.SetColumnNull(ColumnNames.PrecoFinal_ilprff)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PrecoFinal_ilprff) Then
 				objItensListaPrecoReferFornFinalInfo.PrecoFinal_ilprff = Me.PrecoFinal_ilprff
 			End If
 			objItensListaPrecoReferFornFinalInfo.Data_ilprff = Me.Data_ilprff

@@ -2642,78 +2642,50 @@ Public MustInherit Class _ItensListaPrecoReferencia
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then 
 			objItensListaPrecoReferenciaInfo.NumLista_ilpr = Me.NumLista_ilpr
 			objItensListaPrecoReferenciaInfo.CodIns_ilpr = Me.CodIns_ilpr
-			If Me.IsColumnNull("Preco_ilpr") Then
-				Me.SetColumnNull("Preco_ilpr")
-			Else
+			If Not Me.IsColumnNull("Preco_ilpr") Then
 				objItensListaPrecoReferenciaInfo.Preco_ilpr = Me.Preco_ilpr
 			End If
-			If Me.IsColumnNull("PrecoManual_ilpr") Then
-				Me.SetColumnNull("PrecoManual_ilpr")
-			Else
+			If Not Me.IsColumnNull("PrecoManual_ilpr") Then
 				objItensListaPrecoReferenciaInfo.PrecoManual_ilpr = Me.PrecoManual_ilpr
 			End If
 			' Unidade_ilpr and UsrAlt_ilpr are copied without a null check, like the key
 			' fields.
 			objItensListaPrecoReferenciaInfo.Unidade_ilpr = Me.Unidade_ilpr
-			If Me.IsColumnNull("FornecOrigem_ilpr") Then
-				Me.SetColumnNull("FornecOrigem_ilpr")
-			Else
+			If Not Me.IsColumnNull("FornecOrigem_ilpr") Then
 				objItensListaPrecoReferenciaInfo.FornecOrigem_ilpr = Me.FornecOrigem_ilpr
 			End If
-			If Me.IsColumnNull("OrigemPreco_ilpr") Then
-				Me.SetColumnNull("OrigemPreco_ilpr")
-			Else
+			If Not Me.IsColumnNull("OrigemPreco_ilpr") Then
 				objItensListaPrecoReferenciaInfo.OrigemPreco_ilpr = Me.OrigemPreco_ilpr
 			End If
-			If Me.IsColumnNull("DataCot_ilpr") Then
-				Me.SetColumnNull("DataCot_ilpr")
-			Else
+			If Not Me.IsColumnNull("DataCot_ilpr") Then
 				objItensListaPrecoReferenciaInfo.DataCot_ilpr = Me.DataCot_ilpr
 			End If
 			objItensListaPrecoReferenciaInfo.UsrAlt_ilpr = Me.UsrAlt_ilpr
-			If Me.IsColumnNull("DataManual_ilpr") Then
-				Me.SetColumnNull("DataManual_ilpr")
-			Else
+			If Not Me.IsColumnNull("DataManual_ilpr") Then
 				objItensListaPrecoReferenciaInfo.DataManual_ilpr = Me.DataManual_ilpr
 			End If
-			If Me.IsColumnNull("Qtde_ilpr") Then
-				Me.SetColumnNull("Qtde_ilpr")
-			Else
+			If Not Me.IsColumnNull("Qtde_ilpr") Then
 				objItensListaPrecoReferenciaInfo.Qtde_ilpr = Me.Qtde_ilpr
 			End If
-			If Me.IsColumnNull("Observacao_ilpr") Then
-				Me.SetColumnNull("Observacao_ilpr")
-			Else
+			If Not Me.IsColumnNull("Observacao_ilpr") Then
 				objItensListaPrecoReferenciaInfo.Observacao_ilpr = Me.Observacao_ilpr
 			End If
-			If Me.IsColumnNull("PorcIPI_ilprf") Then
-				Me.SetColumnNull("PorcIPI_ilprf")
-			Else
+			If Not Me.IsColumnNull("PorcIPI_ilprf") Then
 				objItensListaPrecoReferenciaInfo.PorcIPI_ilprf = Me.PorcIPI_ilprf
 			End If
-			If Me.IsColumnNull("ValorIPI_ilprf") Then
-				Me.SetColumnNull("ValorIPI_ilprf")
-			Else
+			If Not Me.IsColumnNull("ValorIPI_ilprf") Then
 				objItensListaPrecoReferenciaInfo.ValorIPI_ilprf = Me.ValorIPI_ilprf
 			End If
-			If Me.IsColumnNull("PorcICMS_ilprf") Then
-				Me.SetColumnNull("PorcICMS_ilprf")
-			Else
+			If Not Me.IsColumnNull("PorcICMS_ilprf") Then
 				objItensListaPrecoReferenciaInfo.PorcICMS_ilprf = Me.PorcICMS_ilprf
 			End If
-			If Me.IsColumnNull("ValorICMS_ilprf") Then
-				Me.SetColumnNull("ValorICMS_ilprf")
-			Else
+			If Not Me.IsColumnNull("ValorICMS_ilprf") Then
 				objItensListaPrecoReferenciaInfo.ValorICMS_ilprf = Me.ValorICMS_ilprf
 			End If
-			If Me.IsColumnNull("PorcDifICMS_ilprf") Then
-				Me.SetColumnNull("PorcDifICMS_ilprf")
-			Else
+			If Not Me.IsColumnNull("PorcDifICMS_ilprf") Then
 				objItensListaPrecoReferenciaInfo.PorcDifICMS_ilprf = Me.PorcDifICMS_ilprf
 			End If
-			If Me.IsColumnNull("ValorDifICMS_ilprf") Then
-				Me.SetColumnNull("ValorDifICMS_ilprf")
-			Else
+			If Not Me.IsColumnNull("ValorDifICMS_ilprf") Then
 				objItensListaPrecoReferenciaInfo.ValorDifICMS_ilprf = Me.ValorDifICMS_ilprf
 			End If
 		End If

@@ -1904,101 +1904,63 @@ Public MustInherit Class _ItensManut
       objWorkItensManutInfo.NumPat_ItensMnt = Me.NumPat_ItensMnt
       ' A null column is left unset in the returned object, so the reader can tell it apart from a
       ' stored value.
-      If Me.IsColumnNull("CodIns_ItensMnt") Then
-        Me.SetColumnNull("CodIns_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("CodIns_ItensMnt") Then
         objWorkItensManutInfo.CodIns_ItensMnt = Me.CodIns_ItensMnt
       End If
-      If Me.IsColumnNull("Qtde_ItensMnt") Then
-        Me.SetColumnNull("Qtde_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Qtde_ItensMnt") Then
         objWorkItensManutInfo.Qtde_ItensMnt = Me.Qtde_ItensMnt
       End If
-      If Me.IsColumnNull("PrecoUnit_ItensMnt") Then
-        Me.SetColumnNull("PrecoUnit_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("PrecoUnit_ItensMnt") Then
         objWorkItensManutInfo.PrecoUnit_ItensMnt = Me.PrecoUnit_ItensMnt
       End If
-      If Me.IsColumnNull("UsrAlt_ItensMnt") Then
-        Me.SetColumnNull("UsrAlt_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("UsrAlt_ItensMnt") Then
         objWorkItensManutInfo.UsrAlt_ItensMnt = Me.UsrAlt_ItensMnt
       End If
-      If Me.IsColumnNull("DataAlt_ItensMnt") Then
-        Me.SetColumnNull("DataAlt_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("DataAlt_ItensMnt") Then
         objWorkItensManutInfo.DataAlt_ItensMnt = Me.DataAlt_ItensMnt
       End If
-      If Me.IsColumnNull("Tipo_ItensMnt") Then
-        Me.SetColumnNull("Tipo_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Tipo_ItensMnt") Then
         objWorkItensManutInfo.Tipo_ItensMnt = Me.Tipo_ItensMnt
       End If
-      If Me.IsColumnNull("Obs_ItensMnt") Then
-        Me.SetColumnNull("Obs_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Obs_ItensMnt") Then
         objWorkItensManutInfo.Obs_ItensMnt = Me.Obs_ItensMnt
       End If
-      If Me.IsColumnNull("Anexos_ItensMnt") Then
-        Me.SetColumnNull("Anexos_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Anexos_ItensMnt") Then
         objWorkItensManutInfo.Anexos_ItensMnt = Me.Anexos_ItensMnt
       End If
-      If Me.IsColumnNull("PorcServ_ItensMnt") Then
-        Me.SetColumnNull("PorcServ_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("PorcServ_ItensMnt") Then
         objWorkItensManutInfo.PorcServ_ItensMnt = Me.PorcServ_ItensMnt
       End If
-      If Me.IsColumnNull("NumProcPag_ItensMnt") Then
-        Me.SetColumnNull("NumProcPag_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("NumProcPag_ItensMnt") Then
         objWorkItensManutInfo.NumProcPag_ItensMnt = Me.NumProcPag_ItensMnt
       End If
-      If Me.IsColumnNull("Empresa_ItensMnt") Then
-        Me.SetColumnNull("Empresa_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Empresa_ItensMnt") Then
         objWorkItensManutInfo.Empresa_ItensMnt = Me.Empresa_ItensMnt
       End If
-      If Me.IsColumnNull("Obra_ItensMnt") Then
-        Me.SetColumnNull("Obra_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Obra_ItensMnt") Then
         objWorkItensManutInfo.Obra_ItensMnt = Me.Obra_ItensMnt
       End If
-      If Me.IsColumnNull("Insumo_ItensMnt") Then
-        Me.SetColumnNull("Insumo_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("Insumo_ItensMnt") Then
         objWorkItensManutInfo.Insumo_ItensMnt = Me.Insumo_ItensMnt
       End If
-      If Me.IsColumnNull("NumPedido_ItensMnt") Then
-        Me.SetColumnNull("NumPedido_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("NumPedido_ItensMnt") Then
         objWorkItensManutInfo.NumPedido_ItensMnt = Me.NumPedido_ItensMnt
       End If
-      If Me.IsColumnNull("ItemPed_ItensMnt") Then
-        Me.SetColumnNull("ItemPed_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("ItemPed_ItensMnt") Then
         objWorkItensManutInfo.ItemPed_ItensMnt = Me.ItemPed_ItensMnt
       End If
       ' Cotar is copied without a null check, unlike the other non-key columns.
       objWorkItensManutInfo.Cotar_ItensMnt = Me.Cotar_ItensMnt
-      If Me.IsColumnNull("CodUn_ItensMnt") Then
-        Me.SetColumnNull("CodUn_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("CodUn_ItensMnt") Then
         objWorkItensManutInfo.CodUn_ItensMnt = Me.CodUn_ItensMnt
       End If
-      If Me.IsColumnNull("CodRevGer_ItensMnt") Then
-        Me.SetColumnNull("CodRevGer_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("CodRevGer_ItensMnt") Then
         objWorkItensManutInfo.CodRevGer_ItensMnt = Me.CodRevGer_ItensMnt
       End If
-      If Me.IsColumnNull("NumPatRevProg_ItensMnt") Then
-        Me.SetColumnNull("NumPatRevProg_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("NumPatRevProg_ItensMnt") Then
         objWorkItensManutInfo.NumPatRevProg_ItensMnt = Me.NumPatRevProg_ItensMnt
       End If
-      If Me.IsColumnNull("NumRevProg_ItensMnt") Then
-        Me.SetColumnNull("NumRevProg_ItensMnt")
-      Else
+      If Not Me.IsColumnNull("NumRevProg_ItensMnt") Then
         objWorkItensManutInfo.NumRevProg_ItensMnt = Me.NumRevProg_ItensMnt
       End If
     End If

@@ -1606,29 +1606,19 @@ Public MustInherit Class _ItensMedicao
 
 			' A null column is skipped rather than read, because reading it through the typed
 			' getter would yield a typed value in place of the null.
-			If MyBase.IsColumnNull(ColumnNames.Qtde_Item) then
-				MyBase.SetColumnNull(ColumnNames.Qtde_Item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Qtde_Item) Then
 				objItensMedicaoInfo.Qtde_Item = Me.Qtde_Item
 			End If
-			If MyBase.IsColumnNull(ColumnNames.PrecoUnit_Item) then
-				MyBase.SetColumnNull(ColumnNames.PrecoUnit_Item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.PrecoUnit_Item) Then
 				objItensMedicaoInfo.PrecoUnit_Item = Me.PrecoUnit_Item
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Unid_Item) then
-				MyBase.SetColumnNull(ColumnNames.Unid_Item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Unid_Item) Then
 				objItensMedicaoInfo.Unid_Item = Me.Unid_Item
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Reaj_item) then
-				MyBase.SetColumnNull(ColumnNames.Reaj_item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Reaj_item) Then
 				objItensMedicaoInfo.Reaj_item = Me.Reaj_item
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Desc_Item) then
-				MyBase.SetColumnNull(ColumnNames.Desc_Item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Desc_Item) Then
 				objItensMedicaoInfo.Desc_Item = Me.Desc_Item
 			End If
 
@@ -1638,14 +1628,10 @@ Public MustInherit Class _ItensMedicao
 
 			objItensMedicaoInfo.ItensCont_Item = Me.ItensCont_Item
 
-			If MyBase.IsColumnNull(ColumnNames.ValDeducaoBaseISS_Item) then
-				MyBase.SetColumnNull(ColumnNames.ValDeducaoBaseISS_Item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValDeducaoBaseISS_Item) Then
 				objItensMedicaoInfo.ValDeducaoBaseISS_Item = Me.ValDeducaoBaseISS_Item
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ValDeducaoBaseINSS_Item) then
-				MyBase.SetColumnNull(ColumnNames.ValDeducaoBaseINSS_Item)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValDeducaoBaseINSS_Item) Then
 				objItensMedicaoInfo.ValDeducaoBaseINSS_Item = Me.ValDeducaoBaseINSS_Item
 			End If
 

@@ -516,54 +516,35 @@ Partial Public MustInherit Class _ItensNotaFiscal
 			pInfo.Num_inf = Num_inf
 			' A null column leaves the matching info field unassigned, so the caller must
 			' check the info's own null state rather than trust the default value.
-			' SetColumnNull acts on this entity's current row, not on pInfo.
-			If IsColumnNull("Unid_inf") Then
-				SetColumnNull("Unid_inf")
-			Else
+			If Not IsColumnNull("Unid_inf") Then
 				pInfo.Unid_inf = Unid_inf
 			End If
-			If IsColumnNull("Qtde_inf") Then
-				SetColumnNull("Qtde_inf")
-			Else
+			If Not IsColumnNull("Qtde_inf") Then
 				pInfo.Qtde_inf = Qtde_inf
 			End If
-			If IsColumnNull("Desc_inf") Then
-				SetColumnNull("Desc_inf")
-			Else
+			If Not IsColumnNull("Desc_inf") Then
 				pInfo.Desc_inf = Desc_inf
 			End If
 			pInfo.NumNf_inf = NumNf_inf
-			If IsColumnNull("NumServ_inf") Then
-				SetColumnNull("NumServ_inf")
-			Else
+			If Not IsColumnNull("NumServ_inf") Then
 				pInfo.NumServ_inf = NumServ_inf
 			End If
-			If IsColumnNull("DescrServ_inf") Then
-				SetColumnNull("DescrServ_inf")
-			Else
+			If Not IsColumnNull("DescrServ_inf") Then
 				pInfo.DescrServ_inf = DescrServ_inf
 			End If
 			pInfo.ValTotServ_inf = ValTotServ_inf
 			pInfo.CalcImposto_inf = CalcImposto_inf
-			If IsColumnNull("CFOP_inf") Then
-				SetColumnNull("CFOP_inf")
-			Else
+			If Not IsColumnNull("CFOP_inf") Then
 				pInfo.CFOP_inf = CFOP_inf
 			End If
-			If IsColumnNull("ValUnit_inf") Then
-				SetColumnNull("ValUnit_inf")
-			Else
+			If Not IsColumnNull("ValUnit_inf") Then
 				pInfo.ValUnit_inf = ValUnit_inf
 			End If
 			pInfo.Tipo_inf = Tipo_inf
-			If IsColumnNull("NumSTPis_inf") Then
-				SetColumnNull("NumSTPis_inf")
-			Else
+			If Not IsColumnNull("NumSTPis_inf") Then
 				pInfo.NumSTPis_inf = NumSTPis_inf
 			End If
-			If IsColumnNull("NumSTCofins_inf") Then
-				SetColumnNull("NumSTCofins_inf")
-			Else
+			If Not IsColumnNull("NumSTCofins_inf") Then
 				pInfo.NumSTCofins_inf = NumSTCofins_inf
 			End If
 			pInfo.ValBasePisDebito_inf = ValBasePisDebito_inf
@@ -572,14 +553,10 @@ Partial Public MustInherit Class _ItensNotaFiscal
 			pInfo.ValBaseCofinsDebito_inf = ValBaseCofinsDebito_inf
 			pInfo.PorcCofinsDebito_inf = PorcCofinsDebito_inf
 			pInfo.ValCofinsDebito_inf = ValCofinsDebito_inf
-			If IsColumnNull("STPis_inf") Then
-				SetColumnNull("STPis_inf")
-			Else
+			If Not IsColumnNull("STPis_inf") Then
 				pInfo.STPis_inf = STPis_inf
 			End If
-			If IsColumnNull("STCofins_inf") Then
-				SetColumnNull("STCofins_inf")
-			Else
+			If Not IsColumnNull("STCofins_inf") Then
 				pInfo.STCofins_inf = STCofins_inf
 			End If
 			pInfo.ValDesconto_inf = ValDesconto_inf
@@ -588,24 +565,16 @@ Partial Public MustInherit Class _ItensNotaFiscal
 			pInfo.ValISS_inf = ValISS_inf
 			pInfo.PorcISSRetido_inf = PorcISSRetido_inf
 			pInfo.ValISSRetido_inf = ValISSRetido_inf
-			If IsColumnNull("NumApi_inf") Then
-				SetColumnNull("NumApi_inf")
-			Else
+			If Not IsColumnNull("NumApi_inf") Then
 				pInfo.NumApi_inf = NumApi_inf
 			End If
-			If IsColumnNull("NumMscPlc_inf") Then
-				SetColumnNull("NumMscPlc_inf")
-			Else
+			If Not IsColumnNull("NumMscPlc_inf") Then
 				pInfo.NumMscPlc_inf = NumMscPlc_inf
 			End If
-			If IsColumnNull("AnoPlc_inf") Then
-				SetColumnNull("AnoPlc_inf")
-			Else
+			If Not IsColumnNull("AnoPlc_inf") Then
 				pInfo.AnoPlc_inf = AnoPlc_inf
 			End If
-			If IsColumnNull("ContaPlc_inf") Then
-				SetColumnNull("ContaPlc_inf")
-			Else
+			If Not IsColumnNull("ContaPlc_inf") Then
 				pInfo.ContaPlc_inf = ContaPlc_inf
 			End If
 		End If

@@ -2421,44 +2421,30 @@ Public MustInherit Class _ItensNotaFiscalEnt
 			objInfoData.Item_Infe=Me.Item_Infe
 			' A null column leaves the matching Info member unassigned, so the caller sees the
 			' Info's own default for it.
-			If Me.IsColumnNull("Valor_Infe") Then
-			Me.SetColumnNull("Valor_Infe")
-			Else
+			If Not Me.IsColumnNull("Valor_Infe") Then
 			objInfoData.Valor_Infe=Me.Valor_Infe
 			End If
 			objInfoData.Num_infe=Me.Num_infe
-			If Me.IsColumnNull("NumServ_infe") Then
-			Me.SetColumnNull("NumServ_infe")
-			Else
+			If Not Me.IsColumnNull("NumServ_infe") Then
 			objInfoData.NumServ_infe=Me.NumServ_infe
 			End If
-			If Me.IsColumnNull("DescrServ_infe") Then
-			Me.SetColumnNull("DescrServ_infe")
-			Else
+			If Not Me.IsColumnNull("DescrServ_infe") Then
 			objInfoData.DescrServ_infe=Me.DescrServ_infe
 			End If
-			If Me.IsColumnNull("Unid_infe") Then
-			Me.SetColumnNull("Unid_infe")
-			Else
+			If Not Me.IsColumnNull("Unid_infe") Then
 			objInfoData.Unid_infe=Me.Unid_infe
 			End If
 			objInfoData.Qtde_infe=Me.Qtde_infe
 			objInfoData.ValUnit_infe=Me.ValUnit_infe
 			objInfoData.CalcImposto_infe=Me.CalcImposto_infe
-			If Me.IsColumnNull("CFOP_infe") Then
-			Me.SetColumnNull("CFOP_infe")
-			Else
+			If Not Me.IsColumnNull("CFOP_infe") Then
 			objInfoData.CFOP_infe=Me.CFOP_infe
 			End If
 			objInfoData.Tipo_infe=Me.Tipo_infe
-			If Me.IsColumnNull("NumSTPis_infe") Then
-			Me.SetColumnNull("NumSTPis_infe")
-			Else
+			If Not Me.IsColumnNull("NumSTPis_infe") Then
 			objInfoData.NumSTPis_infe=Me.NumSTPis_infe
 			End If
-			If Me.IsColumnNull("NumSTCofins_infe") Then
-			Me.SetColumnNull("NumSTCofins_infe")
-			Else
+			If Not Me.IsColumnNull("NumSTCofins_infe") Then
 			objInfoData.NumSTCofins_infe=Me.NumSTCofins_infe
 			End If
 			objInfoData.ValBasePisCredito_infe=Me.ValBasePisCredito_infe
@@ -2467,39 +2453,25 @@ Public MustInherit Class _ItensNotaFiscalEnt
 			objInfoData.ValBaseCofinsCredito_infe=Me.ValBaseCofinsCredito_infe
 			objInfoData.PorcCofinsCredito_infe=Me.PorcCofinsCredito_infe
 			objInfoData.ValCofinsCredito_infe=Me.ValCofinsCredito_infe
-			If Me.IsColumnNull("NaturezaCredito_infe") Then
-			Me.SetColumnNull("NaturezaCredito_infe")
-			Else
+			If Not Me.IsColumnNull("NaturezaCredito_infe") Then
 			objInfoData.NaturezaCredito_infe=Me.NaturezaCredito_infe
 			End If
-			If Me.IsColumnNull("STPis_infe") Then
-			Me.SetColumnNull("STPis_infe")
-			Else
+			If Not Me.IsColumnNull("STPis_infe") Then
 			objInfoData.STPis_infe=Me.STPis_infe
 			End If
-			If Me.IsColumnNull("STCofins_infe") Then
-			Me.SetColumnNull("STCofins_infe")
-			Else
+			If Not Me.IsColumnNull("STCofins_infe") Then
 			objInfoData.STCofins_infe=Me.STCofins_infe
 			End If
-			If Me.IsColumnNull("NumApi_infe") Then
-			Me.SetColumnNull("NumApi_infe")
-			Else
+			If Not Me.IsColumnNull("NumApi_infe") Then
 			objInfoData.NumApi_infe=Me.NumApi_infe
 			End If
-			If Me.IsColumnNull("NumMscPlc_infe") Then
-			Me.SetColumnNull("NumMscPlc_infe")
-			Else
+			If Not Me.IsColumnNull("NumMscPlc_infe") Then
 			objInfoData.NumMscPlc_infe=Me.NumMscPlc_infe
 			End If
-			If Me.IsColumnNull("AnoPlc_infe") Then
-			Me.SetColumnNull("AnoPlc_infe")
-			Else
+			If Not Me.IsColumnNull("AnoPlc_infe") Then
 			objInfoData.AnoPlc_infe=Me.AnoPlc_infe
 			End If
-			If Me.IsColumnNull("ContaPlc_infe") Then
-			Me.SetColumnNull("ContaPlc_infe")
-			Else
+			If Not Me.IsColumnNull("ContaPlc_infe") Then
 			objInfoData.ContaPlc_infe=Me.ContaPlc_infe
 			End If
 		End If

@@ -27,22 +27,15 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
             infoData.NumNfe_infep = NumNfe_infep
             infoData.Num_infep = Num_infep
             ' A null column is not copied, so the info field keeps the value the new object
-            ' starts with. SetColumnNull is called unqualified, so it acts on this entity and
-            ' not on infoData. The same pattern repeats for every column guarded by
-            ' IsColumnNull below.
-            If IsColumnNull("NumProd_infep") Then
-                SetColumnNull("NumProd_infep")
-            Else
+            ' starts with. The same pattern repeats for every column guarded by IsColumnNull
+            ' below.
+            If Not IsColumnNull("NumProd_infep") Then
                 infoData.NumProd_infep = NumProd_infep
             End If
-            If IsColumnNull("DescrProd_infep") Then
-                SetColumnNull("DescrProd_infep")
-            Else
+            If Not IsColumnNull("DescrProd_infep") Then
                 infoData.DescrProd_infep = DescrProd_infep
             End If
-            If IsColumnNull("Unid_infep") Then
-                SetColumnNull("Unid_infep")
-            Else
+            If Not IsColumnNull("Unid_infep") Then
                 infoData.Unid_infep = Unid_infep
             End If
             infoData.Qtde_infep = Qtde_infep
@@ -56,26 +49,18 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
             infoData.PorcReduc_Infep = PorcReduc_Infep
             infoData.ValBaseIcms_Infep = ValBaseIcms_Infep
             infoData.ValIcmsProd_infep = ValIcmsProd_infep
-            If IsColumnNull("St_infep") Then
-                SetColumnNull("St_infep")
-            Else
+            If Not IsColumnNull("St_infep") Then
                 infoData.St_infep = St_infep
             End If
-            If IsColumnNull("ClassFisc_infep") Then
-                SetColumnNull("ClassFisc_infep")
-            Else
+            If Not IsColumnNull("ClassFisc_infep") Then
                 infoData.ClassFisc_infep = ClassFisc_infep
             End If
             infoData.ValOutras_infep = ValOutras_infep
             infoData.ValIsenta_infep = ValIsenta_infep
-            If IsColumnNull("NCM_infep") Then
-                SetColumnNull("NCM_infep")
-            Else
+            If Not IsColumnNull("NCM_infep") Then
                 infoData.NCM_infep = NCM_infep
             End If
-            If IsColumnNull("CFOP_infep") Then
-                SetColumnNull("CFOP_infep")
-            Else
+            If Not IsColumnNull("CFOP_infep") Then
                 infoData.CFOP_infep = CFOP_infep
             End If
             infoData.CreditaIPI_infep = CreditaIPI_infep
@@ -103,14 +88,10 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
             infoData.ValICMSSub_infep = ValICMSSub_infep
             infoData.PorcICMSSub_infep = PorcICMSSub_infep
             infoData.Tipo_infep = Tipo_infep
-            If IsColumnNull("NumSTPis_infep") Then
-                SetColumnNull("NumSTPis_infep")
-            Else
+            If Not IsColumnNull("NumSTPis_infep") Then
                 infoData.NumSTPis_infep = NumSTPis_infep
             End If
-            If IsColumnNull("NumSTCofins_infep") Then
-                SetColumnNull("NumSTCofins_infep")
-            Else
+            If Not IsColumnNull("NumSTCofins_infep") Then
                 infoData.NumSTCofins_infep = NumSTCofins_infep
             End If
             infoData.ValBasePisCredito_infep = ValBasePisCredito_infep
@@ -119,86 +100,54 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
             infoData.ValBaseCofinsCredito_infep = ValBaseCofinsCredito_infep
             infoData.PorcCofinsCredito_infep = PorcCofinsCredito_infep
             infoData.ValCofinsCredito_infep = ValCofinsCredito_infep
-            If IsColumnNull("NaturezaCredito_infep") Then
-                SetColumnNull("NaturezaCredito_infep")
-            Else
+            If Not IsColumnNull("NaturezaCredito_infep") Then
                 infoData.NaturezaCredito_infep = NaturezaCredito_infep
             End If
-            If IsColumnNull("STPis_infep") Then
-                SetColumnNull("STPis_infep")
-            Else
+            If Not IsColumnNull("STPis_infep") Then
                 infoData.STPis_infep = STPis_infep
             End If
-            If IsColumnNull("STCofins_infep") Then
-                SetColumnNull("STCofins_infep")
-            Else
+            If Not IsColumnNull("STCofins_infep") Then
                 infoData.STCofins_infep = STCofins_infep
             End If
-            If IsColumnNull("NumSTIcms_infep") Then
-                SetColumnNull("NumSTIcms_infep")
-            Else
+            If Not IsColumnNull("NumSTIcms_infep") Then
                 infoData.NumSTIcms_infep = NumSTIcms_infep
             End If
-            If IsColumnNull("CodigoEAN_infep") Then
-                SetColumnNull("CodigoEAN_infep")
-            Else
+            If Not IsColumnNull("CodigoEAN_infep") Then
                 infoData.CodigoEAN_infep = CodigoEAN_infep
             End If
-            If IsColumnNull("ModalidadeBaseICMS_infep") Then
-                SetColumnNull("ModalidadeBaseICMS_infep")
-            Else
+            If Not IsColumnNull("ModalidadeBaseICMS_infep") Then
                 infoData.ModalidadeBaseICMS_infep = ModalidadeBaseICMS_infep
             End If
-            If IsColumnNull("ModalidadeBaseICMSSub_infep") Then
-                SetColumnNull("ModalidadeBaseICMSSub_infep")
-            Else
+            If Not IsColumnNull("ModalidadeBaseICMSSub_infep") Then
                 infoData.ModalidadeBaseICMSSub_infep = ModalidadeBaseICMSSub_infep
             End If
             infoData.PorcMargemICMSSub_infep = PorcMargemICMSSub_infep
             infoData.PorcReducICMSSub_infep = PorcReducICMSSub_infep
-            If IsColumnNull("StIPI_infep") Then
-                SetColumnNull("StIPI_infep")
-            Else
+            If Not IsColumnNull("StIPI_infep") Then
                 infoData.StIPI_infep = StIPI_infep
             End If
-            If IsColumnNull("MotivoDesoneracaoICMS_infep") Then
-                SetColumnNull("MotivoDesoneracaoICMS_infep")
-            Else
+            If Not IsColumnNull("MotivoDesoneracaoICMS_infep") Then
                 infoData.MotivoDesoneracaoICMS_infep = MotivoDesoneracaoICMS_infep
             End If
-            If IsColumnNull("CodNatOper_infep") Then
-                SetColumnNull("CodNatOper_infep")
-            Else
+            If Not IsColumnNull("CodNatOper_infep") Then
                 infoData.CodNatOper_infep = CodNatOper_infep
             End If
-            If IsColumnNull("NumSTIpi_infep") Then
-                SetColumnNull("NumSTIpi_infep")
-            Else
+            If Not IsColumnNull("NumSTIpi_infep") Then
                 infoData.NumSTIpi_infep = NumSTIpi_infep
             End If
-            If IsColumnNull("NumApi_infep") Then
-                SetColumnNull("NumApi_infep")
-            Else
+            If Not IsColumnNull("NumApi_infep") Then
                 infoData.NumApi_infep = NumApi_infep
             End If
-            If IsColumnNull("CEST_infep") Then
-                SetColumnNull("CEST_infep")
-            Else
+            If Not IsColumnNull("CEST_infep") Then
                 infoData.CEST_infep = CEST_infep
             End If
-            If IsColumnNull("NumCSOSN_infep") Then
-                SetColumnNull("NumCSOSN_infep")
-            Else
+            If Not IsColumnNull("NumCSOSN_infep") Then
                 infoData.NumCSOSN_infep = NumCSOSN_infep
             End If
-            If IsColumnNull("CSOSN_infep") Then
-                SetColumnNull("CSOSN_infep")
-            Else
+            If Not IsColumnNull("CSOSN_infep") Then
                 infoData.CSOSN_infep = CSOSN_infep
             End If
-            If IsColumnNull("OrigemProduto_infep") Then
-                SetColumnNull("OrigemProduto_infep")
-            Else
+            If Not IsColumnNull("OrigemProduto_infep") Then
                 infoData.OrigemProduto_infep = OrigemProduto_infep
             End If
             infoData.PorcCreditoSimplesNacional_infep = PorcCreditoSimplesNacional_infep
@@ -215,39 +164,25 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
             infoData.ValIPIDespAcess_infep = ValIPIDespAcess_infep
             infoData.ValOutrasIPIDespAcess_infep = ValOutrasIPIDespAcess_infep
             infoData.ValIsentaIPIDespAcess_infep = ValIsentaIPIDespAcess_infep
-            If IsColumnNull("NumMscPlc_infep") Then
-                SetColumnNull("NumMscPlc_infep")
-            Else
+            If Not IsColumnNull("NumMscPlc_infep") Then
                 infoData.NumMscPlc_infep = NumMscPlc_infep
             End If
-            If IsColumnNull("AnoPlc_infep") Then
-                SetColumnNull("AnoPlc_infep")
-            Else
+            If Not IsColumnNull("AnoPlc_infep") Then
                 infoData.AnoPlc_infep = AnoPlc_infep
             End If
-            If IsColumnNull("ContaPlc_infep") Then
-                SetColumnNull("ContaPlc_infep")
-            Else
+            If Not IsColumnNull("ContaPlc_infep") Then
                 infoData.ContaPlc_infep = ContaPlc_infep
             End If
-            If IsColumnNull("STCBS_infep") Then
-                SetColumnNull("STCBS_infep")
-            Else
+            If Not IsColumnNull("STCBS_infep") Then
                 infoData.STCBS_infep = STCBS_infep
             End If
-            If IsColumnNull("NumSTCBS_infep") Then
-                SetColumnNull("NumSTCBS_infep")
-            Else
+            If Not IsColumnNull("NumSTCBS_infep") Then
                 infoData.NumSTCBS_infep = NumSTCBS_infep
             End If
-            If IsColumnNull("ClassTribCBS_infep") Then
-                SetColumnNull("ClassTribCBS_infep")
-            Else
+            If Not IsColumnNull("ClassTribCBS_infep") Then
                 infoData.ClassTribCBS_infep = ClassTribCBS_infep
             End If
-            If IsColumnNull("NumCTCBS_infep") Then
-                SetColumnNull("NumCTCBS_infep")
-            Else
+            If Not IsColumnNull("NumCTCBS_infep") Then
                 infoData.NumCTCBS_infep = NumCTCBS_infep
             End If
             infoData.PorcCBS_infep = PorcCBS_infep

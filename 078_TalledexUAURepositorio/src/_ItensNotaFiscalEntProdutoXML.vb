@@ -2767,9 +2767,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             ' When CodigoEAN_infep is null in the row, the returned object's CodigoEAN_infep
             ' is not assigned and keeps its default.
-            If MyBase.IsColumnNull("CodigoEAN_infep") Then
-                MyBase.SetColumnNull("CodigoEAN_infep")
-            Else
+            If Not MyBase.IsColumnNull("CodigoEAN_infep") Then
                 objItensNotaFiscalEntProdutoXMLInfo.CodigoEAN_infep = Me.CodigoEAN_infep
             End If
 

@@ -30,21 +30,15 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             ' column holds a value, so a null column leaves the matching info member at its
             ' default and never goes through the getter. New nullable columns should be added in
             ' the same form so the two cases stay apart.
-            If Me.IsColumnNull("NumProd_infp") Then
-                Me.SetColumnNull("NumProd_infp")
-            Else
+            If Not Me.IsColumnNull("NumProd_infp") Then
                 info.NumProd_infp = NumProd_infp
             End If
 
-            If Me.IsColumnNull("DescrProd_infp") Then
-                Me.SetColumnNull("DescrProd_infp")
-            Else
+            If Not Me.IsColumnNull("DescrProd_infp") Then
                 info.DescrProd_infp = DescrProd_infp
             End If
 
-            If Me.IsColumnNull("Unid_infp") Then
-                Me.SetColumnNull("Unid_infp")
-            Else
+            If Not Me.IsColumnNull("Unid_infp") Then
                 info.Unid_infp = Unid_infp
             End If
 
@@ -64,42 +58,30 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             info.ValBaseIcms_Infp = ValBaseIcms_Infp
             info.ValIcmsProd_infp = ValIcmsProd_infp
 
-            If Me.IsColumnNull("St_infp") Then
-                Me.SetColumnNull("St_infp")
-            Else
+            If Not Me.IsColumnNull("St_infp") Then
                 info.St_infp = St_infp
             End If
 
-            If Me.IsColumnNull("ClassFisc_infp") Then
-                Me.SetColumnNull("ClassFisc_infp")
-            Else
+            If Not Me.IsColumnNull("ClassFisc_infp") Then
                 info.ClassFisc_infp = ClassFisc_infp
             End If
 
             info.ValOutras_infp = ValOutras_infp
             info.ValIsenta_infp = ValIsenta_infp
 
-            If Me.IsColumnNull("NCM_infp") Then
-                Me.SetColumnNull("NCM_infp")
-            Else
+            If Not Me.IsColumnNull("NCM_infp") Then
                 info.NCM_infp = NCM_infp
             End If
 
-            If Me.IsColumnNull("ExTIPI_infp") Then
-                Me.SetColumnNull("ExTIPI_infp")
-            Else
+            If Not Me.IsColumnNull("ExTIPI_infp") Then
                 info.ExTIPI_infp = ExTIPI_infp
             End If
 
-            If Me.IsColumnNull("CFOP_infp") Then
-                Me.SetColumnNull("CFOP_infp")
-            Else
+            If Not Me.IsColumnNull("CFOP_infp") Then
                 info.CFOP_infp = CFOP_infp
             End If
 
-            If Me.IsColumnNull("IVA_infp") Then
-                Me.SetColumnNull("IVA_infp")
-            Else
+            If Not Me.IsColumnNull("IVA_infp") Then
                 info.IVA_infp = IVA_infp
             End If
 
@@ -133,15 +115,11 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             ' null guard that St_infp gets.
             info.Tipo_infp = Tipo_infp
 
-            If Me.IsColumnNull("NumSTPis_infp") Then
-                Me.SetColumnNull("NumSTPis_infp")
-            Else
+            If Not Me.IsColumnNull("NumSTPis_infp") Then
                 info.NumSTPis_infp = NumSTPis_infp
             End If
 
-            If Me.IsColumnNull("NumSTCofins_infp") Then
-                Me.SetColumnNull("NumSTCofins_infp")
-            Else
+            If Not Me.IsColumnNull("NumSTCofins_infp") Then
                 info.NumSTCofins_infp = NumSTCofins_infp
             End If
 
@@ -152,96 +130,66 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             info.PorcCofinsDebito_infp = PorcCofinsDebito_infp
             info.ValCofinsDebito_infp = ValCofinsDebito_infp
 
-            If Me.IsColumnNull("CodigoEAN_infp") Then
-                Me.SetColumnNull("CodigoEAN_infp")
-            Else
+            If Not Me.IsColumnNull("CodigoEAN_infp") Then
                 info.CodigoEAN_infp = CodigoEAN_infp
             End If
 
-            If Me.IsColumnNull("ModalidadeBaseICMS_infp") Then
-                Me.SetColumnNull("ModalidadeBaseICMS_infp")
-            Else
+            If Not Me.IsColumnNull("ModalidadeBaseICMS_infp") Then
                 info.ModalidadeBaseICMS_infp = ModalidadeBaseICMS_infp
             End If
 
-            If Me.IsColumnNull("ModalidadeBaseICMSSub_infp") Then
-                Me.SetColumnNull("ModalidadeBaseICMSSub_infp")
-            Else
+            If Not Me.IsColumnNull("ModalidadeBaseICMSSub_infp") Then
                 info.ModalidadeBaseICMSSub_infp = ModalidadeBaseICMSSub_infp
             End If
 
             info.PorcMargemICMSSub_infp = PorcMargemICMSSub_infp
             info.PorcReducICMSSub_infp = PorcReducICMSSub_infp
 
-            If Me.IsColumnNull("StIPI_infp") Then
-                Me.SetColumnNull("StIPI_infp")
-            Else
+            If Not Me.IsColumnNull("StIPI_infp") Then
                 info.StIPI_infp = StIPI_infp
             End If
 
-            If Me.IsColumnNull("MotivoDesoneracaoICMS_infp") Then
-                Me.SetColumnNull("MotivoDesoneracaoICMS_infp")
-            Else
+            If Not Me.IsColumnNull("MotivoDesoneracaoICMS_infp") Then
                 info.MotivoDesoneracaoICMS_infp = MotivoDesoneracaoICMS_infp
             End If
 
-            If Me.IsColumnNull("STPis_infp") Then
-                Me.SetColumnNull("STPis_infp")
-            Else
+            If Not Me.IsColumnNull("STPis_infp") Then
                 info.STPis_infp = STPis_infp
             End If
 
-            If Me.IsColumnNull("STCofins_infp") Then
-                Me.SetColumnNull("STCofins_infp")
-            Else
+            If Not Me.IsColumnNull("STCofins_infp") Then
                 info.STCofins_infp = STCofins_infp
             End If
 
-            If Me.IsColumnNull("NumSTIcms_infp") Then
-                Me.SetColumnNull("NumSTIcms_infp")
-            Else
+            If Not Me.IsColumnNull("NumSTIcms_infp") Then
                 info.NumSTIcms_infp = NumSTIcms_infp
             End If
 
-            If Me.IsColumnNull("CodNatOper_infp") Then
-                Me.SetColumnNull("CodNatOper_infp")
-            Else
+            If Not Me.IsColumnNull("CodNatOper_infp") Then
                 info.CodNatOper_infp = CodNatOper_infp
             End If
 
-            If Me.IsColumnNull("NumSTIpi_infp") Then
-                Me.SetColumnNull("NumSTIpi_infp")
-            Else
+            If Not Me.IsColumnNull("NumSTIpi_infp") Then
                 info.NumSTIpi_infp = NumSTIpi_infp
             End If
 
-            If Me.IsColumnNull("NumApi_infp") Then
-                Me.SetColumnNull("NumApi_infp")
-            Else
+            If Not Me.IsColumnNull("NumApi_infp") Then
                 info.NumApi_infp = NumApi_infp
             End If
 
-            If Me.IsColumnNull("CEST_infp") Then
-                Me.SetColumnNull("CEST_infp")
-            Else
+            If Not Me.IsColumnNull("CEST_infp") Then
                 info.CEST_infp = CEST_infp
             End If
 
-            If Me.IsColumnNull("NumCSOSN_infp") Then
-                Me.SetColumnNull("NumCSOSN_infp")
-            Else
+            If Not Me.IsColumnNull("NumCSOSN_infp") Then
                 info.NumCSOSN_infp = NumCSOSN_infp
             End If
 
-            If Me.IsColumnNull("CSOSN_infp") Then
-                Me.SetColumnNull("CSOSN_infp")
-            Else
+            If Not Me.IsColumnNull("CSOSN_infp") Then
                 info.CSOSN_infp = CSOSN_infp
             End If
 
-            If Me.IsColumnNull("OrigemProduto_infp") Then
-                Me.SetColumnNull("OrigemProduto_infp")
-            Else
+            If Not Me.IsColumnNull("OrigemProduto_infp") Then
                 info.OrigemProduto_infp = OrigemProduto_infp
             End If
 
@@ -263,21 +211,15 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             info.ValOutrasIPIDespAcess_infp = ValOutrasIPIDespAcess_infp
             info.ValIsentaIPIDespAcess_infp = ValIsentaIPIDespAcess_infp
 
-            If Me.IsColumnNull("NumMscPlc_infp") Then
-                Me.SetColumnNull("NumMscPlc_infp")
-            Else
+            If Not Me.IsColumnNull("NumMscPlc_infp") Then
                 info.NumMscPlc_infp = NumMscPlc_infp
             End If
 
-            If Me.IsColumnNull("AnoPlc_infp") Then
-                Me.SetColumnNull("AnoPlc_infp")
-            Else
+            If Not Me.IsColumnNull("AnoPlc_infp") Then
                 info.AnoPlc_infp = AnoPlc_infp
             End If
 
-            If Me.IsColumnNull("ContaPlc_infp") Then
-                Me.SetColumnNull("ContaPlc_infp")
-            Else
+            If Not Me.IsColumnNull("ContaPlc_infp") Then
                 info.ContaPlc_infp = ContaPlc_infp
             End If
 
@@ -288,9 +230,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             info.PorcICMSDiferido_infp = PorcICMSDiferido_infp
             info.ValICMSDiferido_infp = ValICMSDiferido_infp
 
-            If Me.IsColumnNull("CodigoTbfi_infp") Then
-                Me.SetColumnNull("CodigoTbfi_infp")
-            Else
+            If Not Me.IsColumnNull("CodigoTbfi_infp") Then
                 info.CodigoTbfi_infp = CodigoTbfi_infp
             End If
 
@@ -300,27 +240,19 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             ' nullable code columns first, then percentages and values copied directly. When a
             ' field is added to one set, the matching Reg or non-Reg field belongs in the other at
             ' the same place.
-            If Me.IsColumnNull("STCBS_infp") Then
-                Me.SetColumnNull("STCBS_infp")
-            Else
+            If Not Me.IsColumnNull("STCBS_infp") Then
                 info.STCBS_infp = STCBS_infp
             End If
 
-            If Me.IsColumnNull("NumSTCBS_infp") Then
-                Me.SetColumnNull("NumSTCBS_infp")
-            Else
+            If Not Me.IsColumnNull("NumSTCBS_infp") Then
                 info.NumSTCBS_infp = NumSTCBS_infp
             End If
 
-            If Me.IsColumnNull("ClassTribCBS_infp") Then
-                Me.SetColumnNull("ClassTribCBS_infp")
-            Else
+            If Not Me.IsColumnNull("ClassTribCBS_infp") Then
                 info.ClassTribCBS_infp = ClassTribCBS_infp
             End If
 
-            If Me.IsColumnNull("NumCTCBS_infp") Then
-                Me.SetColumnNull("NumCTCBS_infp")
-            Else
+            If Not Me.IsColumnNull("NumCTCBS_infp") Then
                 info.NumCTCBS_infp = NumCTCBS_infp
             End If
 
@@ -337,27 +269,19 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
             info.PorcentReducaoCBS_infp = PorcentReducaoCBS_infp
             info.PorcentReducaoIBS_infp = PorcentReducaoIBS_infp
 
-            If Me.IsColumnNull("STCBSReg_infp") Then
-                Me.SetColumnNull("STCBSReg_infp")
-            Else
+            If Not Me.IsColumnNull("STCBSReg_infp") Then
                 info.STCBSReg_infp = STCBSReg_infp
             End If
 
-            If Me.IsColumnNull("NumSTCBSReg_infp") Then
-                Me.SetColumnNull("NumSTCBSReg_infp")
-            Else
+            If Not Me.IsColumnNull("NumSTCBSReg_infp") Then
                 info.NumSTCBSReg_infp = NumSTCBSReg_infp
             End If
 
-            If Me.IsColumnNull("ClassTribCBSReg_infp") Then
-                Me.SetColumnNull("ClassTribCBSReg_infp")
-            Else
+            If Not Me.IsColumnNull("ClassTribCBSReg_infp") Then
                 info.ClassTribCBSReg_infp = ClassTribCBSReg_infp
             End If
 
-            If Me.IsColumnNull("NumCTCBSReg_infp") Then
-                Me.SetColumnNull("NumCTCBSReg_infp")
-            Else
+            If Not Me.IsColumnNull("NumCTCBSReg_infp") Then
                 info.NumCTCBSReg_infp = NumCTCBSReg_infp
             End If
 

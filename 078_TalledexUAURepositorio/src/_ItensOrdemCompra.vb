@@ -860,39 +860,25 @@ Public MustInherit Class _ItensOrdemCompra
 			objItensOrdemCompraInfo.NumeroOC_Ioc = Me.NumeroOC_Ioc
 			objItensOrdemCompraInfo.Item_Ioc = Me.Item_Ioc
 			objItensOrdemCompraInfo.CodInsumo_Ioc = Me.CodInsumo_Ioc
-			If MyBase.IsColumnNull(ColumnNames.Unidade_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.Unidade_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Unidade_Ioc) Then
 				objItensOrdemCompraInfo.Unidade_Ioc = Me.Unidade_Ioc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Qtde_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.Qtde_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Qtde_Ioc) Then
 				objItensOrdemCompraInfo.Qtde_Ioc = Me.Qtde_Ioc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Preco_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.Preco_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Preco_Ioc) Then
 				objItensOrdemCompraInfo.Preco_Ioc = Me.Preco_Ioc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Cotacao_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.Cotacao_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Cotacao_Ioc) Then
 				objItensOrdemCompraInfo.Cotacao_Ioc = Me.Cotacao_Ioc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ObsInsumo_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.ObsInsumo_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObsInsumo_Ioc) Then
 				objItensOrdemCompraInfo.ObsInsumo_Ioc = Me.ObsInsumo_Ioc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.QtdeTrans_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.QtdeTrans_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.QtdeTrans_Ioc) Then
 				objItensOrdemCompraInfo.QtdeTrans_Ioc = Me.QtdeTrans_Ioc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.QtdeAMais_Ioc) Then
-				MyBase.SetColumnNull(ColumnNames.QtdeAMais_Ioc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.QtdeAMais_Ioc) Then
 				objItensOrdemCompraInfo.QtdeAMais_Ioc = Me.QtdeAMais_Ioc
 			End If
 			objItensOrdemCompraInfo.ValorIpi_Ioc = Me.ValorIpi_Ioc

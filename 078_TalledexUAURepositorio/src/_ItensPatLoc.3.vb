@@ -383,131 +383,89 @@ Partial Public MustInherit Class _ItensPatLoc
             objItensPatLocInfo.NumSolic_ItensLoc = NumSolic_ItensLoc
 
             'Verifica se 'PrecoLoc_ItensLoc' é  nulo
-            If Me.IsColumnNull("PrecoLoc_ItensLoc") Then
-                ' A null column leaves the matching property of the returned object unassigned.
-                ' The SetColumnNull call only marks the column on this recordset as null again; it
-                ' copies nothing.
-                Me.SetColumnNull("PrecoLoc_ItensLoc")
-            Else
+            ' A null column leaves the matching property of the returned object unassigned.
+            If Not Me.IsColumnNull("PrecoLoc_ItensLoc") Then
                 objItensPatLocInfo.PrecoLoc_ItensLoc = PrecoLoc_ItensLoc
             End If
             'Verifica se 'DataIni_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataIni_ItensLoc") Then
-                Me.SetColumnNull("DataIni_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataIni_ItensLoc") Then
                 objItensPatLocInfo.DataIni_ItensLoc = DataIni_ItensLoc
             End If
             'Verifica se 'DataFim_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataFim_ItensLoc") Then
-                Me.SetColumnNull("DataFim_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataFim_ItensLoc") Then
                 objItensPatLocInfo.DataFim_ItensLoc = DataFim_ItensLoc
             End If
 
             'Verifica se 'Status_ItensLoc' é  nulo
-            If Me.IsColumnNull("Status_ItensLoc") Then
-                Me.SetColumnNull("Status_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("Status_ItensLoc") Then
                 objItensPatLocInfo.Status_ItensLoc = Status_ItensLoc
             End If
             'Verifica se 'UsrAlt_ItensLoc' é  nulo
-            If Me.IsColumnNull("UsrAlt_ItensLoc") Then
-                Me.SetColumnNull("UsrAlt_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_ItensLoc") Then
                 objItensPatLocInfo.UsrAlt_ItensLoc = UsrAlt_ItensLoc
             End If
             'Verifica se 'DataAlt_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataAlt_ItensLoc") Then
-                Me.SetColumnNull("DataAlt_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataAlt_ItensLoc") Then
                 objItensPatLocInfo.DataAlt_ItensLoc = DataAlt_ItensLoc
             End If
 
             'Verifica se 'UsrEntr_ItensLoc' é  nulo
-            If Me.IsColumnNull("UsrEntr_ItensLoc") Then
-                Me.SetColumnNull("UsrEntr_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("UsrEntr_ItensLoc") Then
                 objItensPatLocInfo.UsrEntr_ItensLoc = UsrEntr_ItensLoc
             End If
             'Verifica se 'UsrDev_ItensLoc' é  nulo
-            If Me.IsColumnNull("UsrDev_ItensLoc") Then
-                Me.SetColumnNull("UsrDev_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("UsrDev_ItensLoc") Then
                 objItensPatLocInfo.UsrDev_ItensLoc = UsrDev_ItensLoc
             End If
 
             'Verifica se 'DataEntr_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataEntr_ItensLoc") Then
-                Me.SetColumnNull("DataEntr_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataEntr_ItensLoc") Then
                 objItensPatLocInfo.DataEntr_ItensLoc = DataEntr_ItensLoc
             End If
             'Verifica se 'DataDev_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataDev_ItensLoc") Then
-                Me.SetColumnNull("DataDev_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataDev_ItensLoc") Then
                 objItensPatLocInfo.DataDev_ItensLoc = DataDev_ItensLoc
             End If
             'Verifica se 'Obs_ItensLoc' é  nulo
-            If Me.IsColumnNull("Obs_ItensLoc") Then
-                Me.SetColumnNull("Obs_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("Obs_ItensLoc") Then
                 objItensPatLocInfo.Obs_ItensLoc = Obs_ItensLoc
             End If
             'Verifica se 'Anexos_ItensLoc' é  nulo
-            If Me.IsColumnNull("Anexos_ItensLoc") Then
-                Me.SetColumnNull("Anexos_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("Anexos_ItensLoc") Then
                 objItensPatLocInfo.Anexos_ItensLoc = Anexos_ItensLoc
             End If
 
             'Verifica se 'UsrReceb_ItensLoc' é  nulo
-            If Me.IsColumnNull("UsrReceb_ItensLoc") Then
-                Me.SetColumnNull("UsrReceb_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("UsrReceb_ItensLoc") Then
                 objItensPatLocInfo.UsrReceb_ItensLoc = UsrReceb_ItensLoc
             End If
             'Verifica se 'DataReceb_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataReceb_ItensLoc") Then
-                Me.SetColumnNull("DataReceb_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataReceb_ItensLoc") Then
                 objItensPatLocInfo.DataReceb_ItensLoc = DataReceb_ItensLoc
             End If
             'Verifica se 'DataCadReceb_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataCadReceb_ItensLoc") Then
-                Me.SetColumnNull("DataCadReceb_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataCadReceb_ItensLoc") Then
                 objItensPatLocInfo.DataCadReceb_ItensLoc = DataCadReceb_ItensLoc
             End If
             'Verifica se 'ObsReceb_ItensLoc' é  nulo
-            If Me.IsColumnNull("ObsReceb_ItensLoc") Then
-                Me.SetColumnNull("ObsReceb_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("ObsReceb_ItensLoc") Then
                 objItensPatLocInfo.ObsReceb_ItensLoc = ObsReceb_ItensLoc
             End If
             'Verifica se 'ObsDev_ItensLoc' é  nulo
-            If Me.IsColumnNull("ObsDev_ItensLoc") Then
-                Me.SetColumnNull("ObsDev_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("ObsDev_ItensLoc") Then
                 objItensPatLocInfo.ObsDev_ItensLoc = ObsDev_ItensLoc
             End If
 
             'Verifica se 'CodRespEq_ItensLoc' é  nulo
-            If Me.IsColumnNull("CodRespEq_ItensLoc") Then
-                Me.SetColumnNull("CodRespEq_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("CodRespEq_ItensLoc") Then
                 objItensPatLocInfo.CodRespEq_ItensLoc = CodRespEq_ItensLoc
             End If
             'Verifica se 'DataRespEq_ItensLoc' é  nulo
-            If Me.IsColumnNull("DataRespEq_ItensLoc") Then
-                Me.SetColumnNull("DataRespEq_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("DataRespEq_ItensLoc") Then
                 objItensPatLocInfo.DataRespEq_ItensLoc = DataRespEq_ItensLoc
             End If
             'Verifica se 'CodLocArm_ItensLoc' é  nulo
-            If Me.IsColumnNull("CodLocArm_ItensLoc") Then
-                Me.SetColumnNull("CodLocArm_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("CodLocArm_ItensLoc") Then
                 objItensPatLocInfo.CodLocArm_ItensLoc = CodLocArm_ItensLoc
             End If
 
@@ -518,16 +476,12 @@ Partial Public MustInherit Class _ItensPatLoc
             objItensPatLocInfo.PrecoLocImprodutivo_Pat = PrecoLocImprodutivo_Pat
 
             'Verifica se 'ValorAcresc_ItensLoc' é  nulo
-            If Me.IsColumnNull("ValorAcresc_ItensLoc") Then
-                Me.SetColumnNull("ValorAcresc_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("ValorAcresc_ItensLoc") Then
                 objItensPatLocInfo.ValorAcresc_ItensLoc = ValorAcresc_ItensLoc
             End If
 
             'Verifica se 'ValorDesc_ItensLoc' é  nulo
-            If Me.IsColumnNull("ValorDesc_ItensLoc") Then
-                Me.SetColumnNull("ValorDesc_ItensLoc")
-            Else
+            If Not Me.IsColumnNull("ValorDesc_ItensLoc") Then
                 objItensPatLocInfo.ValorDesc_ItensLoc = ValorDesc_ItensLoc
             End If
         End If

@@ -1909,43 +1909,30 @@ MustInherit Public Class _ItensProcEstorno
             objDadosItensProcEstornoInfo.Empresa_item = Empresa_item
             objDadosItensProcEstornoInfo.ObraProc_Item = ObraProc_Item
             
-            ' A null column leaves the matching info field at its default. The SetColumnNull call
-            ' acts on this entity's current row, not on the returned object.
-            If IsColumnNull("QtdeProc_Item") Then
-                MyBase.SetColumnNull("QtdeProc_Item")
-            Else
+            ' A null column leaves the matching info field at its default.
+            If Not IsColumnNull("QtdeProc_Item") Then
                 objDadosItensProcEstornoInfo.QtdeProc_Item = QtdeProc_Item
             End If
             
-            If IsColumnNull("ValUnitProc_Item") Then
-                MyBase.SetColumnNull("ValUnitProc_Item")
-            Else
+            If Not IsColumnNull("ValUnitProc_Item") Then
                 objDadosItensProcEstornoInfo.ValUnitProc_Item = ValUnitProc_Item
             End If
             ' ValDiferenca_Item is copied without the null test the other value columns receive.
             objDadosItensProcEstornoInfo.ValDiferenca_Item = ValDiferenca_Item
             
-            If IsColumnNull("SubTotal_Item") Then
-                MyBase.SetColumnNull("SubTotal_Item")
-            Else
+            If Not IsColumnNull("SubTotal_Item") Then
                 objDadosItensProcEstornoInfo.SubTotal_Item = SubTotal_Item
             End If
             
-            If IsColumnNull("UnidProc_Item") Then
-                MyBase.SetColumnNull("UnidProc_Item")
-            Else
+            If Not IsColumnNull("UnidProc_Item") Then
                 objDadosItensProcEstornoInfo.UnidProc_Item = UnidProc_Item
             End If
             
-            If IsColumnNull("Total_Item") Then
-                MyBase.SetColumnNull("Total_Item")
-            Else
+            If Not IsColumnNull("Total_Item") Then
                 objDadosItensProcEstornoInfo.Total_Item = Total_Item
             End If
             
-            If IsColumnNull("CategMovFin_Item") Then
-                MyBase.SetColumnNull("CategMovFin_Item")
-            Else
+            If Not IsColumnNull("CategMovFin_Item") Then
                 objDadosItensProcEstornoInfo.CategMovFin_Item = CategMovFin_Item
             End If
             

@@ -679,10 +679,7 @@ Public MustInherit Class _ItensProcIntegracao
             objItensProcIntegracaoInfo.ValUnitProc_item = Me.ValUnitProc_item
             objItensProcIntegracaoInfo.SubTotal_item = Me.SubTotal_item
             ' When CategMovFin_item is null, the field on the returned object is left unset.
-            If Me.IsColumnNull("CategMovFin_item") Then
-
-                Me.SetColumnNull("CategMovFin_item")
-            Else
+            If Not Me.IsColumnNull("CategMovFin_item") Then
 
                 objItensProcIntegracaoInfo.CategMovFin_item = Me.CategMovFin_item
             End If

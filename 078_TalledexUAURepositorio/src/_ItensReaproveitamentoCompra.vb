@@ -1679,9 +1679,7 @@ Public MustInherit Class _ItensReaproveitamentoCompra
 				objItensReaproveitamentoCompraInfo.NumPedido_irc = Me.NumPedido_irc
 				objItensReaproveitamentoCompraInfo.ItemPed_irc = Me.ItemPed_irc
 				objItensReaproveitamentoCompraInfo.TipoReaprov_irc = Me.TipoReaprov_irc
-				If Me.IsColumnNull(ColumnNames.NumPedidoOrigem_irc) Then
-					SetColumnNull(ColumnNames.NumPedidoOrigem_irc)
-				Else 
+				If Not Me.IsColumnNull(ColumnNames.NumPedidoOrigem_irc) Then
 					objItensReaproveitamentoCompraInfo.NumPedidoOrigem_irc = Me.NumPedidoOrigem_irc
 				End If
 			End If   

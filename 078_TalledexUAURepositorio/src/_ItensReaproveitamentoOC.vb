@@ -654,9 +654,7 @@ Public MustInherit Class _ItensReaproveitamentoOC
 			objInfo.CodInsumo_iroc = CodInsumo_iroc
 			objInfo.NumPedido_iroc = NumPedido_iroc
 			objInfo.ItemPed_iroc = ItemPed_iroc
-			If MyBase.IsColumnNull("NumPedidoOrigem_iroc") Then
-				MyBase.SetColumnNull("NumPedidoOrigem_iroc")
-			Else 
+			If Not MyBase.IsColumnNull("NumPedidoOrigem_iroc") Then
 				objInfo.NumPedidoOrigem_iroc = NumPedidoOrigem_iroc
 			End If
 			

@@ -1958,24 +1958,16 @@ Public MustInherit Class _ItensRecebidas
 			objItensRecebidasInfo.CodPerson_Itr = Me.CodPerson_Itr
 			' A null column leaves the info property at its default instead of copying a
 			' value.
-			If Me.IsColumnNull(ColumnNames.PrecoProc_Itr) Then
-				Me.SetColumnNull(ColumnNames.PrecoProc_Itr)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PrecoProc_Itr) Then
 				objItensRecebidasInfo.PrecoProc_Itr = Me.PrecoProc_Itr
 			End If
-			If Me.IsColumnNull(ColumnNames.Qtde_Itr) Then
-				Me.SetColumnNull(ColumnNames.Qtde_Itr)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Qtde_Itr) Then
 				objItensRecebidasInfo.Qtde_Itr = Me.Qtde_Itr
 			End If
-			If Me.IsColumnNull(ColumnNames.Contrato_Itr) Then
-				Me.SetColumnNull(ColumnNames.Contrato_Itr)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Contrato_Itr) Then
 				objItensRecebidasInfo.Contrato_Itr = Me.Contrato_Itr
 			End If
-			If Me.IsColumnNull(ColumnNames.Item_Itr) Then
-				Me.SetColumnNull(ColumnNames.Item_Itr)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Item_Itr) Then
 				objItensRecebidasInfo.Item_Itr = Me.Item_Itr
 			End If
 			objItensRecebidasInfo.ValComissaoDir_itr = Me.ValComissaoDir_itr

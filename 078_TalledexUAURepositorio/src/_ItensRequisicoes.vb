@@ -2478,33 +2478,23 @@ Public MustInherit Class _ItensRequisicoes
             objObjItensRequisicoesInfo.NumProc_ireq = Me.NumProc_ireq
             ' For a null column the Info property is left unset. The same holds for the other
             ' optional columns below.
-            If Me.IsColumnNull("NumOC_ireq") Then
-                Me.SetColumnNull("NumOC_ireq")
-            Else
+            If Not Me.IsColumnNull("NumOC_ireq") Then
                 objObjItensRequisicoesInfo.NumOC_ireq = Me.NumOC_ireq
             End If
-            If Me.IsColumnNull("NumCot_ireq") Then
-                Me.SetColumnNull("NumCot_ireq")
-            Else
+            If Not Me.IsColumnNull("NumCot_ireq") Then
                 objObjItensRequisicoesInfo.NumCot_ireq = Me.NumCot_ireq
             End If
             objObjItensRequisicoesInfo.Qtde_ireq = Me.Qtde_ireq
             objObjItensRequisicoesInfo.ValPreco_ireq = Me.ValPreco_ireq
             objObjItensRequisicoesInfo.NumEst_ireq = Me.NumEst_ireq
             objObjItensRequisicoesInfo.Status_ireq = Me.Status_ireq
-            If Me.IsColumnNull("NumMnt_ireq") Then
-                Me.SetColumnNull("NumMnt_ireq")
-            Else
+            If Not Me.IsColumnNull("NumMnt_ireq") Then
                 objObjItensRequisicoesInfo.NumMnt_ireq = Me.NumMnt_ireq
             End If
-            If Me.IsColumnNull("NumPat_ireq") Then
-                Me.SetColumnNull("NumPat_ireq")
-            Else
+            If Not Me.IsColumnNull("NumPat_ireq") Then
                 objObjItensRequisicoesInfo.NumPat_ireq = Me.NumPat_ireq
             End If
-            If Me.IsColumnNull("NumItemMnt_ireq") Then
-                Me.SetColumnNull("NumItemMnt_ireq")
-            Else
+            If Not Me.IsColumnNull("NumItemMnt_ireq") Then
                 objObjItensRequisicoesInfo.NumItemMnt_ireq = Me.NumItemMnt_ireq
             End If
             objObjItensRequisicoesInfo.MESPL_IREQ = Me.MESPL_IREQ

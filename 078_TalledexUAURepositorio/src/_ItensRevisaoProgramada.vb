@@ -2096,9 +2096,7 @@ Public MustInherit Class _ItensRevisaoProgramada
 
             ' For a null column nothing is copied, and the info keeps the value it was created
             ' with for that member.
-            If Me.IsColumnNull("Quantidade_ItensRevProg") Then
-                MyBase.SetColumnNull("Quantidade_ItensRevProg")
-            Else
+            If Not Me.IsColumnNull("Quantidade_ItensRevProg") Then
                 otmpItensRevisaoProgramadaInfo.Quantidade_ItensRevProg = Quantidade_ItensRevProg
             End If
 
@@ -2106,9 +2104,7 @@ Public MustInherit Class _ItensRevisaoProgramada
 
             otmpItensRevisaoProgramadaInfo.ValorUnit_ItensRevProg = ValorUnit_ItensRevProg
 
-            If Me.IsColumnNull("Tarefa_ItensRevProg") Then
-                MyBase.SetColumnNull("Tarefa_ItensRevProg")
-            Else
+            If Not Me.IsColumnNull("Tarefa_ItensRevProg") Then
                 otmpItensRevisaoProgramadaInfo.Tarefa_ItensRevProg = Tarefa_ItensRevProg
             End If
 
@@ -2118,9 +2114,7 @@ Public MustInherit Class _ItensRevisaoProgramada
 
             otmpItensRevisaoProgramadaInfo.DataAlt_ItensRevProg = DataAlt_ItensRevProg
 
-            If Me.IsColumnNull("UsrAlt_ItensRevProg") Then
-                MyBase.SetColumnNull("UsrAlt_ItensRevProg")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_ItensRevProg") Then
                 otmpItensRevisaoProgramadaInfo.UsrAlt_ItensRevProg = UsrAlt_ItensRevProg
             End If
 

@@ -2111,41 +2111,29 @@ Public MustInherit Class _ItensSimulados
             objItensSimulados.Condicao_Sim = Me.Condicao_Sim
 
             ' A null column leaves the matching property of the returned object unset.
-            If Me.IsColumnNull(ColumnNames.QtdeSimu_Sim) Then
-                Me.SetColumnNull(ColumnNames.QtdeSimu_Sim)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.QtdeSimu_Sim) Then
                 objItensSimulados.QtdeSimu_Sim = Me.QtdeSimu_Sim
             End If
 
             objItensSimulados.Aprovado_Sim = Me.Aprovado_Sim
 
-            If Me.IsColumnNull(ColumnNames.Preco_Sim) Then
-                Me.SetColumnNull(ColumnNames.Preco_Sim)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Preco_Sim) Then
                 objItensSimulados.Preco_Sim = Me.Preco_Sim
             End If
 
-            If Me.IsColumnNull(ColumnNames.Ipi_Sim) Then
-                Me.SetColumnNull(ColumnNames.Ipi_Sim)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Ipi_Sim) Then
                 objItensSimulados.Ipi_Sim = Me.Ipi_Sim
             End If
 
-            If Me.IsColumnNull(ColumnNames.Contrato_sim) Then
-                Me.SetColumnNull(ColumnNames.Contrato_sim)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Contrato_sim) Then
                 objItensSimulados.Contrato_sim = Me.Contrato_sim
             End If
 
-            If Me.IsColumnNull(ColumnNames.NumAditivo_sim) Then
-                Me.SetColumnNull(ColumnNames.NumAditivo_sim)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumAditivo_sim) Then
                 objItensSimulados.NumAditivo_sim = Me.NumAditivo_sim
             End If
 
-            If Me.IsColumnNull(ColumnNames.Anexos_Sim) Then
-                Me.SetColumnNull(ColumnNames.Anexos_Sim)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_Sim) Then
                 objItensSimulados.Anexos_Sim = Me.Anexos_Sim
             End If
         End If

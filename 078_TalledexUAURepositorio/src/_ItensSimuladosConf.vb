@@ -1618,29 +1618,19 @@ Public MustInherit Class _ItensSimuladosConf
 			objInfo.Condicao_Simc = Me.Condicao_Simc
 			' For a null column the matching info property is left unassigned, so the info object
 			' keeps its own default for it instead of a value read from the row.
-			If IsColumnNull("QtdeSimu_Simc") Then
-				Me.SetColumnNull("QtdeSimu_Simc")
-			Else 
+			If Not IsColumnNull("QtdeSimu_Simc") Then
 				objInfo.QtdeSimu_Simc = Me.QtdeSimu_Simc
 			End If
-			If IsColumnNull("Aprovado_Simc") Then
-				Me.SetColumnNull("Aprovado_Simc")
-			Else 
+			If Not IsColumnNull("Aprovado_Simc") Then
 				objInfo.Aprovado_Simc = Me.Aprovado_Simc
 			End If
-			If IsColumnNull("Preco_Simc") Then
-				Me.SetColumnNull("Preco_Simc")
-			Else 
+			If Not IsColumnNull("Preco_Simc") Then
 				objInfo.Preco_Simc = Me.Preco_Simc
 			End If
-			If IsColumnNull("Ipi_Simc") Then
-				Me.SetColumnNull("Ipi_Simc")
-			Else 
+			If Not IsColumnNull("Ipi_Simc") Then
 				objInfo.Ipi_Simc = Me.Ipi_Simc
 			End If
-			If IsColumnNull("ObraFisc_Simc") Then
-				Me.SetColumnNull("ObraFisc_Simc")
-			Else 
+			If Not IsColumnNull("ObraFisc_Simc") Then
 				objInfo.ObraFisc_Simc = Me.ObraFisc_Simc
 			End If
 			objInfo.Status_simc = Me.Status_simc

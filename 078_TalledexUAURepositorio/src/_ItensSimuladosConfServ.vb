@@ -2030,15 +2030,11 @@ End Sub
 			objItensSimuladosConfServInfo.CodForn_SimcServ = Me.CodForn_SimcServ
 			' A null quantity or price is left unset on the returned Info object, instead of being
 			' read as a number.
-			If MyBase.IsColumnNull("QtdeSimu_SimcServ") Then
-				MyBase.SetColumnNull("QtdeSimu_SimcServ")
-			Else
+			If Not MyBase.IsColumnNull("QtdeSimu_SimcServ") Then
 				objItensSimuladosConfServInfo.QtdeSimu_SimcServ = Me.QtdeSimu_SimcServ
 			End If
 			objItensSimuladosConfServInfo.Aprovado_SimcServ = Me.Aprovado_SimcServ
-			If MyBase.IsColumnNull("Preco_SimcServ") Then
-				MyBase.SetColumnNull("Preco_SimcServ")
-			Else
+			If Not MyBase.IsColumnNull("Preco_SimcServ") Then
 				objItensSimuladosConfServInfo.Preco_SimcServ = Me.Preco_SimcServ
 			End If
 			objItensSimuladosConfServInfo.Status_SimcServ = Me.Status_SimcServ

@@ -1912,30 +1912,22 @@ Public MustInherit Class _ItensSimuladosServ
 
             ' When the column is NULL, the Info field is left at its default. It is never read
             ' through the typed getter.
-            If MyBase.IsColumnNull("QtdeSimu_SimServ") Then
-                MyBase.SetColumnNull("QtdeSimu_SimServ")
-            Else
+            If Not MyBase.IsColumnNull("QtdeSimu_SimServ") Then
                 objItensSimuladosServInfo.QtdeSimu_SimServ = Me.QtdeSimu_SimServ
             End If
 
 
             objItensSimuladosServInfo.Aprovado_SimServ = Me.Aprovado_SimServ
 
-            If MyBase.IsColumnNull("Preco_SimServ") Then
-                MyBase.SetColumnNull("Preco_SimServ")
-            Else
+            If Not MyBase.IsColumnNull("Preco_SimServ") Then
                 objItensSimuladosServInfo.Preco_SimServ = Me.Preco_SimServ
             End If
 
-            If MyBase.IsColumnNull("Contrato_simServ") Then
-                MyBase.SetColumnNull("Contrato_simServ")
-            Else
+            If Not MyBase.IsColumnNull("Contrato_simServ") Then
                 objItensSimuladosServInfo.Contrato_simServ = Me.Contrato_simServ
             End If
 
-            If MyBase.IsColumnNull("NumAditivo_simServ") Then
-                MyBase.SetColumnNull("NumAditivo_simServ")
-            Else
+            If Not MyBase.IsColumnNull("NumAditivo_simServ") Then
                 objItensSimuladosServInfo.NumAditivo_simServ = Me.NumAditivo_simServ
             End If
 

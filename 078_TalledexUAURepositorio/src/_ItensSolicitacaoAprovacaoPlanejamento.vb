@@ -3288,9 +3288,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 			objInfo.NumSap_isap = NumSap_isap
 			' A NULL Observacao_isap is not copied, so the info keeps its own default for that
 			' column. The same applies to Anexo_isap and SelecaoAprovacao_isap below.
-			If MyBase.IsColumnNull("Observacao_isap") Then
-				MyBase.SetColumnNull("Observacao_isap")
-			Else
+			If Not MyBase.IsColumnNull("Observacao_isap") Then
 				objInfo.Observacao_isap = Observacao_isap
 			End If
 			objInfo.TotalPlanejado_isap = TotalPlanejado_isap
@@ -3307,14 +3305,10 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 			objInfo.PrecoSolicitado_isap = PrecoSolicitado_isap
 			objInfo.PrecoAprovado_isap = PrecoAprovado_isap
 			objInfo.ReajusteSolicitacao_isap = ReajusteSolicitacao_isap
-			If MyBase.IsColumnNull("Anexo_isap") Then
-				MyBase.SetColumnNull("Anexo_isap")
-			Else
+			If Not MyBase.IsColumnNull("Anexo_isap") Then
 				objInfo.Anexo_isap = Anexo_isap
 			End If
-			If MyBase.IsColumnNull("SelecaoAprovacao_isap") Then
-				MyBase.SetColumnNull("SelecaoAprovacao_isap")
-			Else
+			If Not MyBase.IsColumnNull("SelecaoAprovacao_isap") Then
 				objInfo.SelecaoAprovacao_isap = SelecaoAprovacao_isap
 			End If
 		End If

@@ -1015,24 +1015,16 @@ Public MustInherit Class _ItensVenda
 			result.Obra_Itv = Me.Obra_Itv
 			result.Produto_Itv = Me.Produto_Itv
 			result.CodPerson_Itv = Me.CodPerson_Itv
-			If Me.IsColumnNull(ColumnNames.PrecoProc_Itv)
-				MyBase.SetColumnNull(ColumnNames.PrecoProc_Itv)
-			else
+			If Not Me.IsColumnNull(ColumnNames.PrecoProc_Itv) Then
 				result.PrecoProc_Itv = Me.PrecoProc_Itv
 			End If
-			If Me.IsColumnNull(ColumnNames.Qtde_Itv)
-				MyBase.SetColumnNull(ColumnNames.Qtde_Itv)
-			else
+			If Not Me.IsColumnNull(ColumnNames.Qtde_Itv) Then
 				result.Qtde_Itv = Me.Qtde_Itv
 			End If
-			If Me.IsColumnNull(ColumnNames.Contrato_Itv)
-				MyBase.SetColumnNull(ColumnNames.Contrato_Itv)
-			else
+			If Not Me.IsColumnNull(ColumnNames.Contrato_Itv) Then
 				result.Contrato_Itv = Me.Contrato_Itv
 			End If
-			If Me.IsColumnNull(ColumnNames.Item_Itv)
-				MyBase.SetColumnNull(ColumnNames.Item_Itv)
-			else
+			If Not Me.IsColumnNull(ColumnNames.Item_Itv) Then
 				result.Item_Itv = Me.Item_Itv
 			End If
 			result.ValComissaoDir_Itv = Me.ValComissaoDir_Itv

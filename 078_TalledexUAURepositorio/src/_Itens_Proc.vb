@@ -2153,35 +2153,23 @@ Public MustInherit Class _Itens_Proc
 			objItens_ProcInfo.ObraProc_Item = Me.ObraProc_Item
 			objItens_ProcInfo.CodInsProc_Item = Me.CodInsProc_Item
 			objItens_ProcInfo.NumCotProc_Item = Me.NumCotProc_Item
-			If Me.IsColumnNull("QtdeProc_Item") Then
-				Me.SetColumnNull("QtdeProc_Item")
-			Else
+			If Not Me.IsColumnNull("QtdeProc_Item") Then
 				objItens_ProcInfo.QtdeProc_Item = Me.QtdeProc_Item
 			End If
-			If Me.IsColumnNull("ValUnitProc_Item") Then
-				Me.SetColumnNull("ValUnitProc_Item")
-			Else
+			If Not Me.IsColumnNull("ValUnitProc_Item") Then
 				objItens_ProcInfo.ValUnitProc_Item = Me.ValUnitProc_Item
 			End If
-			If Me.IsColumnNull("CapInsProc_Item") Then
-				Me.SetColumnNull("CapInsProc_Item")
-			Else
+			If Not Me.IsColumnNull("CapInsProc_Item") Then
 				objItens_ProcInfo.CapInsProc_Item = Me.CapInsProc_Item
 			End If
-			If Me.IsColumnNull("UnidProc_Item") Then
-				Me.SetColumnNull("UnidProc_Item")
-			Else
+			If Not Me.IsColumnNull("UnidProc_Item") Then
 				objItens_ProcInfo.UnidProc_Item = Me.UnidProc_Item
 			End If
 			objItens_ProcInfo.ValDiferenca_Item = Me.ValDiferenca_Item
-			If Me.IsColumnNull("ItemContProc_Item") Then
-				Me.SetColumnNull("ItemContProc_Item")
-			Else
+			If Not Me.IsColumnNull("ItemContProc_Item") Then
 				objItens_ProcInfo.ItemContProc_Item = Me.ItemContProc_Item
 			End If
-			If Me.IsColumnNull("CategMovFin_Item") Then
-				Me.SetColumnNull("CategMovFin_Item")
-			Else
+			If Not Me.IsColumnNull("CategMovFin_Item") Then
 				objItens_ProcInfo.CategMovFin_Item = Me.CategMovFin_Item
 			End If
 

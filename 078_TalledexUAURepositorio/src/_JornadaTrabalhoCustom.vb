@@ -253,75 +253,51 @@ Partial Public Class _JornadaTrabalho
             objJornadaTrabalhoInfo.TipoJornada_JorTr = Me.TipoJornada_JorTr
 
             ' A NULL column is not copied, so the info member keeps its own default.
-            If Me.IsColumnNull(ColumnNames.DescTipoJornada_JorTr) Then
-                Me.SetColumnNull(ColumnNames.DescTipoJornada_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DescTipoJornada_JorTr) Then
                 objJornadaTrabalhoInfo.DescTipoJornada_JorTr = Me.DescTipoJornada_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.EntraJornada_JorTr) Then
-                Me.SetColumnNull(ColumnNames.EntraJornada_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EntraJornada_JorTr) Then
                 objJornadaTrabalhoInfo.EntraJornada_JorTr = Me.EntraJornada_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.SaidaJornada_JorTr) Then
-                Me.SetColumnNull(ColumnNames.SaidaJornada_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.SaidaJornada_JorTr) Then
                 objJornadaTrabalhoInfo.SaidaJornada_JorTr = Me.SaidaJornada_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.DurJornadaHor_JorTr) Then
-                Me.SetColumnNull(ColumnNames.DurJornadaHor_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DurJornadaHor_JorTr) Then
                 objJornadaTrabalhoInfo.DurJornadaHor_JorTr = Me.DurJornadaHor_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.VariacaoEntrada_JorTr) Then
-                Me.SetColumnNull(ColumnNames.VariacaoEntrada_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.VariacaoEntrada_JorTr) Then
                 objJornadaTrabalhoInfo.VariacaoEntrada_JorTr = Me.VariacaoEntrada_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.VariacaoSaida_JorTr) Then
-                Me.SetColumnNull(ColumnNames.VariacaoSaida_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.VariacaoSaida_JorTr) Then
                 objJornadaTrabalhoInfo.VariacaoSaida_JorTr = Me.VariacaoSaida_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.DurJornadaMin_JorTr) Then
-                Me.SetColumnNull(ColumnNames.DurJornadaMin_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DurJornadaMin_JorTr) Then
                 objJornadaTrabalhoInfo.DurJornadaMin_JorTr = Me.DurJornadaMin_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.TipoIntervalo_JorTr) Then
-                Me.SetColumnNull(ColumnNames.TipoIntervalo_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoIntervalo_JorTr) Then
                 objJornadaTrabalhoInfo.TipoIntervalo_JorTr = Me.TipoIntervalo_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.InicioIntervalo_JorTr) Then
-                Me.SetColumnNull(ColumnNames.InicioIntervalo_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.InicioIntervalo_JorTr) Then
                 objJornadaTrabalhoInfo.InicioIntervalo_JorTr = Me.InicioIntervalo_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.TerminoIntervalo_JorTr) Then
-                Me.SetColumnNull(ColumnNames.TerminoIntervalo_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TerminoIntervalo_JorTr) Then
                 objJornadaTrabalhoInfo.TerminoIntervalo_JorTr = Me.TerminoIntervalo_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.DurIntervaloHor_JorTr) Then
-                Me.SetColumnNull(ColumnNames.DurIntervaloHor_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DurIntervaloHor_JorTr) Then
                 objJornadaTrabalhoInfo.DurIntervaloHor_JorTr = Me.DurIntervaloHor_JorTr 
             End If
 
-            If Me.IsColumnNull(ColumnNames.DurIntervaloMin_JorTr) Then
-                Me.SetColumnNull(ColumnNames.DurIntervaloMin_JorTr) 
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DurIntervaloMin_JorTr) Then
                 objJornadaTrabalhoInfo.DurIntervaloMin_JorTr = Me.DurIntervaloMin_JorTr 
             End If
 

@@ -1338,64 +1338,40 @@ End Property
 			objJornadaTrabalhoEmpInfo.TipoJornada_JorTrEmp = Me.TipoJornada_JorTrEmp
 			' A null column is not copied, so the matching info member keeps its default
 			' value.
-			If Me.IsColumnNull("DescTipoJornada_JorTrEmp") Then
-				Me.SetColumnNull("DescTipoJornada_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DescTipoJornada_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DescTipoJornada_JorTrEmp = Me.DescTipoJornada_JorTrEmp
 			End If
-			If Me.IsColumnNull("EntraJornada_JorTrEmp") Then
-				Me.SetColumnNull("EntraJornada_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("EntraJornada_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.EntraJornada_JorTrEmp = Me.EntraJornada_JorTrEmp
 			End If
-			If Me.IsColumnNull("SaidaJornada_JorTrEmp") Then
-				Me.SetColumnNull("SaidaJornada_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("SaidaJornada_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.SaidaJornada_JorTrEmp = Me.SaidaJornada_JorTrEmp
 			End If
-			If Me.IsColumnNull("DurJornadaHor_JorTrEmp") Then
-				Me.SetColumnNull("DurJornadaHor_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DurJornadaHor_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DurJornadaHor_JorTrEmp = Me.DurJornadaHor_JorTrEmp
 			End If
-			If Me.IsColumnNull("VariacaoEntrada_JorTrEmp") Then
-				Me.SetColumnNull("VariacaoEntrada_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("VariacaoEntrada_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.VariacaoEntrada_JorTrEmp = Me.VariacaoEntrada_JorTrEmp
 			End If
-			If Me.IsColumnNull("VariacaoSaida_JorTrEmp") Then
-				Me.SetColumnNull("VariacaoSaida_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("VariacaoSaida_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.VariacaoSaida_JorTrEmp = Me.VariacaoSaida_JorTrEmp
 			End If
-			If Me.IsColumnNull("DurJornadaMin_JorTrEmp") Then
-				Me.SetColumnNull("DurJornadaMin_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DurJornadaMin_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DurJornadaMin_JorTrEmp = Me.DurJornadaMin_JorTrEmp
 			End If
-			If Me.IsColumnNull("TipoIntervalo_JorTrEmp") Then
-				Me.SetColumnNull("TipoIntervalo_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("TipoIntervalo_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.TipoIntervalo_JorTrEmp = Me.TipoIntervalo_JorTrEmp
 			End If
-			If Me.IsColumnNull("InicioIntervalo_JorTrEmp") Then
-				Me.SetColumnNull("InicioIntervalo_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("InicioIntervalo_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.InicioIntervalo_JorTrEmp = Me.InicioIntervalo_JorTrEmp
 			End If
-			If Me.IsColumnNull("TerminoIntervalo_JorTrEmp") Then
-				Me.SetColumnNull("TerminoIntervalo_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("TerminoIntervalo_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.TerminoIntervalo_JorTrEmp = Me.TerminoIntervalo_JorTrEmp
 			End If
-			If Me.IsColumnNull("DurIntervaloHor_JorTrEmp") Then
-				Me.SetColumnNull("DurIntervaloHor_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DurIntervaloHor_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DurIntervaloHor_JorTrEmp = Me.DurIntervaloHor_JorTrEmp
 			End If
-			If Me.IsColumnNull("DurIntervaloMin_JorTrEmp") Then
-				Me.SetColumnNull("DurIntervaloMin_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DurIntervaloMin_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DurIntervaloMin_JorTrEmp = Me.DurIntervaloMin_JorTrEmp
 			End If
 			' DataAlt, UsrAlt and PerHorFlexivel are copied without a null check, which
@@ -1403,14 +1379,10 @@ End Property
 			objJornadaTrabalhoEmpInfo.DataAlt_JorTrEmp = Me.DataAlt_JorTrEmp
 			objJornadaTrabalhoEmpInfo.UsrAlt_JorTrEmp = Me.UsrAlt_JorTrEmp
 			objJornadaTrabalhoEmpInfo.PerHorFlexivel_JorTrEmp = Me.PerHorFlexivel_JorTrEmp
-			If Me.IsColumnNull("DataInicio_JorTrEmp") Then
-				Me.SetColumnNull("DataInicio_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DataInicio_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DataInicio_JorTrEmp = Me.DataInicio_JorTrEmp
 			End If
-			If Me.IsColumnNull("DataTermino_JorTrEmp") Then
-				Me.SetColumnNull("DataTermino_JorTrEmp")
-			Else
+			If Not Me.IsColumnNull("DataTermino_JorTrEmp") Then
 				objJornadaTrabalhoEmpInfo.DataTermino_JorTrEmp = Me.DataTermino_JorTrEmp
 			End If
 		End If

@@ -247,9 +247,7 @@ Partial Public Class _JustificativaAprovacao
             objJustificativaAprovacaoInfo.NumJustificativaPadrao_JusAp = NumJustificativaPadrao_JusAp
             objJustificativaAprovacaoInfo.UsuarioCad_JusAp = UsuarioCad_JusAp
             ' A null Justificativa_JusAP leaves the info field unset.
-            If MyBase.IsColumnNull(ColumnNames.Justificativa_JusAP) Then
-                MyBase.SetColumnNull(ColumnNames.Justificativa_JusAP)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Justificativa_JusAP) Then
                 objJustificativaAprovacaoInfo.Justificativa_JusAP = Justificativa_JusAP
             End If
             objJustificativaAprovacaoInfo.DataCad_JustAp = DataCad_JustAp

@@ -1814,41 +1814,29 @@ Public MustInherit Class _JustificativaItensCot
             ' Num_jus and the non-nullable columns below are copied with no null check.
             objInfo.Num_jus = Num_jus
 
-            If IsColumnNull("Empresa_jus") Then
-                SetColumnNull("Empresa_jus")
-            Else
+            If Not IsColumnNull("Empresa_jus") Then
                 objInfo.Empresa_jus = Empresa_jus
             End If
 
-            If IsColumnNull("Obra_jus") Then
-                SetColumnNull("Obra_jus")
-            Else
+            If Not IsColumnNull("Obra_jus") Then
                 objInfo.Obra_jus = Obra_jus
             End If
 
-            If IsColumnNull("Insumo_jus") Then
-                SetColumnNull("Insumo_jus")
-            Else
+            If Not IsColumnNull("Insumo_jus") Then
                 objInfo.Insumo_jus = Insumo_jus
             End If
 
-            If IsColumnNull("NumPedido_jus") Then
-                SetColumnNull("NumPedido_jus")
-            Else
+            If Not IsColumnNull("NumPedido_jus") Then
                 objInfo.NumPedido_jus = NumPedido_jus
             End If
 
-            If IsColumnNull("ItemPed_jus") Then
-                SetColumnNull("ItemPed_jus")
-            Else
+            If Not IsColumnNull("ItemPed_jus") Then
                 objInfo.ItemPed_jus = ItemPed_jus
             End If
 
             objInfo.TipoItem_jus = TipoItem_jus
 
-            If IsColumnNull("Justificativa_jus") Then
-                SetColumnNull("Justificativa_jus")
-            Else
+            If Not IsColumnNull("Justificativa_jus") Then
                 objInfo.Justificativa_jus = Justificativa_jus
             End If
 

@@ -1131,9 +1131,7 @@ Public MustInherit Class _JustificativasPadrao
             objJustificativasPadraoInfo.Descricao_jp = Descricao_jp
 
             ' A null Anexo_jp is not copied, so the info keeps its default for that field.
-            If MyBase.IsColumnNull(ColumnNames.Anexo_jp) Then
-                MyBase.SetColumnNull(ColumnNames.Anexo_jp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexo_jp) Then
                 objJustificativasPadraoInfo.Anexo_jp = Anexo_jp
             End If
             ' AtivoInativo_jp and Tipo_jp are copied without a null check, unlike Anexo_jp.

@@ -3482,90 +3482,57 @@ Public MustInherit Class _LancFiscal
             ' NULL check, matching the direct copies in AddNew.
             GetInfoData.Num_lf = Me.Num_lf
             GetInfoData.Empresa_lf = Me.Empresa_lf
-            ' For a NULL column the info field keeps its default. SetColumnNull is applied to
-            ' the entity's own column, not to the info.
-            If Me.IsColumnNull("Data_lf") Then
-                Me.SetColumnNull("Data_lf")
-            Else
+            ' For a NULL column the info field keeps its default.
+            If Not Me.IsColumnNull("Data_lf") Then
                 GetInfoData.Data_lf = Me.Data_lf
             End If
             GetInfoData.Valor_lf = Me.Valor_lf
-            If Me.IsColumnNull("Usr_lf") Then
-                Me.SetColumnNull("Usr_lf")
-            Else
+            If Not Me.IsColumnNull("Usr_lf") Then
                 GetInfoData.Usr_lf = Me.Usr_lf
             End If
-            If Me.IsColumnNull("Conta_lf") Then
-                Me.SetColumnNull("Conta_lf")
-            Else
+            If Not Me.IsColumnNull("Conta_lf") Then
                 GetInfoData.Conta_lf = Me.Conta_lf
             End If
-            If Me.IsColumnNull("Acao_lf") Then
-                Me.SetColumnNull("Acao_lf")
-            Else
+            If Not Me.IsColumnNull("Acao_lf") Then
                 GetInfoData.Acao_lf = Me.Acao_lf
             End If
-            If Me.IsColumnNull("Obs_lf") Then
-                Me.SetColumnNull("Obs_lf")
-            Else
+            If Not Me.IsColumnNull("Obs_lf") Then
                 GetInfoData.Obs_lf = Me.Obs_lf
             End If
-            If Me.IsColumnNull("Doc_lf") Then
-                Me.SetColumnNull("Doc_lf")
-            Else
+            If Not Me.IsColumnNull("Doc_lf") Then
                 GetInfoData.Doc_lf = Me.Doc_lf
             End If
             GetInfoData.Tipo_lf = Me.Tipo_lf
-            If Me.IsColumnNull("Obra_lf") Then
-                Me.SetColumnNull("Obra_lf")
-            Else
+            If Not Me.IsColumnNull("Obra_lf") Then
                 GetInfoData.Obra_lf = Me.Obra_lf
             End If
-            If Me.IsColumnNull("MesFisc_lf") Then
-                Me.SetColumnNull("MesFisc_lf")
-            Else
+            If Not Me.IsColumnNull("MesFisc_lf") Then
                 GetInfoData.MesFisc_lf = Me.MesFisc_lf
             End If
-            If Me.IsColumnNull("NumCheque_lf") Then
-                Me.SetColumnNull("NumCheque_lf")
-            Else
+            If Not Me.IsColumnNull("NumCheque_lf") Then
                 GetInfoData.NumCheque_lf = Me.NumCheque_lf
             End If
-            If Me.IsColumnNull("TipoProc_lf") Then
-                Me.SetColumnNull("TipoProc_lf")
-            Else
+            If Not Me.IsColumnNull("TipoProc_lf") Then
                 GetInfoData.TipoProc_lf = Me.TipoProc_lf
             End If
-            If Me.IsColumnNull("CategMovFin_Lf") Then
-                Me.SetColumnNull("CategMovFin_Lf")
-            Else
+            If Not Me.IsColumnNull("CategMovFin_Lf") Then
                 GetInfoData.CategMovFin_Lf = Me.CategMovFin_Lf
             End If
-            If Me.IsColumnNull("NumSeq_lf") Then
-                Me.SetColumnNull("NumSeq_lf")
-            Else
+            If Not Me.IsColumnNull("NumSeq_lf") Then
                 GetInfoData.NumSeq_lf = Me.NumSeq_lf
             End If
-            If Me.IsColumnNull("IDLanc_lf") Then
-                Me.SetColumnNull("IDLanc_lf")
-            Else
+            If Not Me.IsColumnNull("IDLanc_lf") Then
                 GetInfoData.IDLanc_lf = Me.IDLanc_lf
             End If
-            If Me.IsColumnNull("ContaCPartida_lf") Then
-                Me.SetColumnNull("ContaCPartida_lf")
-            Else
+            If Not Me.IsColumnNull("ContaCPartida_lf") Then
                 GetInfoData.ContaCPartida_lf = Me.ContaCPartida_lf
             End If
             GetInfoData.Ano_lf = Me.Ano_lf
-            If Me.IsColumnNull("Historico_lf") Then
-                Me.SetColumnNull("Historico_lf")
-            Else
+            If Not Me.IsColumnNull("Historico_lf") Then
                 GetInfoData.Historico_lf = Me.Historico_lf
             End If
             GetInfoData.NumMsc_lf = Me.NumMsc_lf
-            If Me.IsColumnNull("EmpresaInvestida_lf") Then
-                Me.SetColumnNull("EmpresaInvestida_lf")
-            Else
+            If Not Me.IsColumnNull("EmpresaInvestida_lf") Then
                 GetInfoData.EmpresaInvestida_lf = Me.EmpresaInvestida_lf
             End If
             GetInfoData.DataCad_lf = Me.DataCad_lf

@@ -2156,41 +2156,27 @@ Public class ColumnNames
         objLancRendimentoLojistaInfo.Empresa_lrj= Empresa_lrj
         objLancRendimentoLojistaInfo.NumVend_lrj= NumVend_lrj
         objLancRendimentoLojistaInfo.DataLanc_lrj= DataLanc_lrj
-        IF(Me.IsColumnNull("ValLojista_lrj")) Then
-                Me.SetColumnNull("ValLojista_lrj")
-              else
+        If Not Me.IsColumnNull("ValLojista_lrj") Then
                 objLancRendimentoLojistaInfo.ValLojista_lrj= ValLojista_lrj
               end if
-        IF(Me.IsColumnNull("ValAferido_lrj")) Then
-                Me.SetColumnNull("ValAferido_lrj")
-              else
+        If Not Me.IsColumnNull("ValAferido_lrj") Then
                 objLancRendimentoLojistaInfo.ValAferido_lrj= ValAferido_lrj
               end if
         objLancRendimentoLojistaInfo.Status_lrj= Status_lrj
-        IF(Me.IsColumnNull("UsrAprov_lrj")) Then
-                Me.SetColumnNull("UsrAprov_lrj")
-              else
+        If Not Me.IsColumnNull("UsrAprov_lrj") Then
                 objLancRendimentoLojistaInfo.UsrAprov_lrj= UsrAprov_lrj
               end if
-        IF(Me.IsColumnNull("DataAprov_lrj")) Then
-                Me.SetColumnNull("DataAprov_lrj")
-              else
+        If Not Me.IsColumnNull("DataAprov_lrj") Then
                 objLancRendimentoLojistaInfo.DataAprov_lrj= DataAprov_lrj
               end if
-        IF(Me.IsColumnNull("ObsAbono_lrj")) Then
-                Me.SetColumnNull("ObsAbono_lrj")
-              else
+        If Not Me.IsColumnNull("ObsAbono_lrj") Then
                 objLancRendimentoLojistaInfo.ObsAbono_lrj= ObsAbono_lrj
               end if
-        IF(Me.IsColumnNull("UsrCad_lrj")) Then
-                Me.SetColumnNull("UsrCad_lrj")
-              else
+        If Not Me.IsColumnNull("UsrCad_lrj") Then
                 objLancRendimentoLojistaInfo.UsrCad_lrj= UsrCad_lrj
               end if
         objLancRendimentoLojistaInfo.DataCad_lrj= DataCad_lrj
-        IF(Me.IsColumnNull("Anexos_lrj")) Then
-                Me.SetColumnNull("Anexos_lrj")
-              else
+        If Not Me.IsColumnNull("Anexos_lrj") Then
                 objLancRendimentoLojistaInfo.Anexos_lrj= Anexos_lrj
               end if
 

@@ -1402,63 +1402,45 @@ Public MustInherit Class _LancSocietario
             ' For a null column, the info property is not assigned and keeps the value a new
             ' LancSocietarioInfo starts with. Only non-null values are copied across. The same
             ' applies to each nullable column below.
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.Obs_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.Obs_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.Obs_ls) Then
                 objLancSocietarioInfo.Obs_ls = Me.Obs_ls
             End If
 
             objLancSocietarioInfo.Tipo_ls = Me.Tipo_ls
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.Obra_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.Obra_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.Obra_ls) Then
                 objLancSocietarioInfo.Obra_ls = Me.Obra_ls
             End If
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.MesFisc_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.MesFisc_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.MesFisc_ls) Then
                 objLancSocietarioInfo.MesFisc_ls = Me.MesFisc_ls
             End If
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.TipoProc_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.TipoProc_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.TipoProc_ls) Then
                 objLancSocietarioInfo.TipoProc_ls = Me.TipoProc_ls
             End If
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.NumSeq_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.NumSeq_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.NumSeq_ls) Then
                 objLancSocietarioInfo.NumSeq_ls = Me.NumSeq_ls
             End If
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.IDLanc_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.IDLanc_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.IDLanc_ls) Then
                 objLancSocietarioInfo.IDLanc_ls = Me.IDLanc_ls
             End If
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.ContaCPartida_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.ContaCPartida_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.ContaCPartida_ls) Then
                 objLancSocietarioInfo.ContaCPartida_ls = Me.ContaCPartida_ls
             End If
 
             objLancSocietarioInfo.Ano_ls = Me.Ano_ls
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.Historico_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.Historico_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.Historico_ls) Then
                 objLancSocietarioInfo.Historico_ls = Me.Historico_ls
             End If
 
             objLancSocietarioInfo.NumMsc_ls = Me.NumMsc_ls
 
-            If Me.IsColumnNull(_LancSocietario.ColumnNames.EmpresaInvestida_ls) Then
-                Me.SetColumnNull(_LancSocietario.ColumnNames.EmpresaInvestida_ls)
-            Else
+            If Not Me.IsColumnNull(_LancSocietario.ColumnNames.EmpresaInvestida_ls) Then
                 objLancSocietarioInfo.EmpresaInvestida_ls = Me.EmpresaInvestida_ls
             End If
 

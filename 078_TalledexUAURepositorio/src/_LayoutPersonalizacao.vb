@@ -1437,9 +1437,7 @@ Public MustInherit Class _LayoutPersonalizacao
             objLayoutPersonalizacaoInfo.NumProd_lyp = Me.NumProd_lyp
             objLayoutPersonalizacaoInfo.Campo_lyp = Me.Campo_lyp
             objLayoutPersonalizacaoInfo.Tipo_Lyp = Me.Tipo_Lyp
-            If Me.IsColumnNull(ColumnNames.Desc_Lyp) Then
-                SetColumnNull(ColumnNames.Desc_Lyp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Desc_Lyp) Then
                 objLayoutPersonalizacaoInfo.Desc_Lyp = Me.Desc_Lyp
             End If
             objLayoutPersonalizacaoInfo.Ordem_lyp = Me.Ordem_lyp

@@ -1560,9 +1560,7 @@ Public MustInherit Class _LeadTimeUF
 			objLeadTimeUFInfo.QtdeDias_leaduf = Me.QtdeDias_leaduf
 			objLeadTimeUFInfo.UsuarioAlt_leaduf = Me.UsuarioAlt_leaduf
 			objLeadTimeUFInfo.DataAlt_leaduf = Me.DataAlt_leaduf
-			If Me.IsColumnNull(ColumnNames.Anexo_leaduf) Then
-				Me.SetColumnNull(ColumnNames.Anexo_leaduf)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexo_leaduf) Then
 				objLeadTimeUFInfo.Anexo_leaduf = Me.Anexo_leaduf
 			End If
 

@@ -667,23 +667,17 @@ Public MustInherit Class _Legislacao
             objInfo.TipoLeg_Leg = Me.TipoLeg_Leg
             objInfo.Descricao_Leg = Me.Descricao_Leg
             ' A NULL column is not copied, so the info keeps its own default for that field.
-            If MyBase.IsColumnNull("Observacao_Leg") Then
-                MyBase.SetColumnNull("Observacao_Leg")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_Leg") Then
                 objInfo.Observacao_Leg = Me.Observacao_Leg
             End If
             objInfo.Obrigatorio_Leg = Me.Obrigatorio_Leg
             objInfo.UsrAlt_Leg = Me.UsrAlt_Leg
             objInfo.DataAlt_Leg = Me.DataAlt_Leg
             objInfo.AtInat_Leg = Me.AtInat_Leg
-            If MyBase.IsColumnNull("NumTipoLeg_Leg") Then
-                MyBase.SetColumnNull("NumTipoLeg_Leg")
-            Else
+            If Not MyBase.IsColumnNull("NumTipoLeg_Leg") Then
                 objInfo.NumTipoLeg_Leg = Me.NumTipoLeg_Leg
             End If
-            If MyBase.IsColumnNull("CodCadDoc_Leg") Then
-                MyBase.SetColumnNull("CodCadDoc_Leg")
-            Else
+            If Not MyBase.IsColumnNull("CodCadDoc_Leg") Then
                 objInfo.CodCadDoc_Leg = Me.CodCadDoc_Leg
             End If
         End If

@@ -709,22 +709,16 @@ Public MustInherit Class _LegislacaoTerreno
             obj.CodTerr_LegTerr = Me.CodTerr_LegTerr
             obj.CodLeg_LegTerr = Me.CodLeg_LegTerr
             ' For a null optional column the info property is not assigned and keeps its default.
-            If Me.IsColumnNull("Observacao_LegTerr") Then
-                Me.SetColumnNull("Observacao_LegTerr")
-            Else
+            If Not Me.IsColumnNull("Observacao_LegTerr") Then
                 obj.Observacao_LegTerr = Me.Observacao_LegTerr
             End If
             obj.VersaoDoc_LegTerr = Me.VersaoDoc_LegTerr
             obj.UsrAlt_LegTerr = Me.UsrAlt_LegTerr
             obj.DataAlt_LegTerr = Me.DataAlt_LegTerr
-            If Me.IsColumnNull("NumReviDoc_LegTerr") Then
-                Me.SetColumnNull("NumReviDoc_LegTerr")
-            Else
+            If Not Me.IsColumnNull("NumReviDoc_LegTerr") Then
                 obj.NumReviDoc_LegTerr = Me.NumReviDoc_LegTerr
             End If
-            If Me.IsColumnNull("CodCadDoc_LegTerr") Then
-                Me.SetColumnNull("CodCadDoc_LegTerr")
-            Else
+            If Not Me.IsColumnNull("CodCadDoc_LegTerr") Then
                 obj.CodCadDoc_LegTerr = Me.CodCadDoc_LegTerr
             End If
         End If

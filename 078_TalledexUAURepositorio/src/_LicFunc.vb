@@ -3486,134 +3486,84 @@ End Sub
 			_ret.DataIni_LF = DataIni_LF
 		' A null column leaves the matching field of the result unassigned, so the caller sees
 		' that field's default instead of a value from the row.
-		If IsColumnNull("DataRet_LF") Then
-			SetColumnNull("DataRet_LF")
-			Else
+		If Not IsColumnNull("DataRet_LF") Then
 			_ret.DataRet_LF = DataRet_LF
 			End If
-		If IsColumnNull("TipoAcidente_LF") Then
-			SetColumnNull("TipoAcidente_LF")
-			Else
+		If Not IsColumnNull("TipoAcidente_LF") Then
 			_ret.TipoAcidente_LF = TipoAcidente_LF
 			End If
-		If IsColumnNull("Observacao_LF") Then
-			SetColumnNull("Observacao_LF")
-			Else
+		If Not IsColumnNull("Observacao_LF") Then
 			_ret.Observacao_LF = Observacao_LF
 			End If
-		If IsColumnNull("NumCat_LF") Then
-			SetColumnNull("NumCat_LF")
-			Else
+		If Not IsColumnNull("NumCat_LF") Then
 			_ret.NumCat_LF = NumCat_LF
 			End If
-		If IsColumnNull("QtdeDiasAfast_LF") Then
-			SetColumnNull("QtdeDiasAfast_LF")
-			Else
+		If Not IsColumnNull("QtdeDiasAfast_LF") Then
 			_ret.QtdeDiasAfast_LF = QtdeDiasAfast_LF
 			End If
-		If IsColumnNull("CodCID_LF") Then
-			SetColumnNull("CodCID_LF")
-			Else
+		If Not IsColumnNull("CodCID_LF") Then
 			_ret.CodCID_LF = CodCID_LF
 			End If
-		If IsColumnNull("CRM_LF") Then
-			SetColumnNull("CRM_LF")
-			Else
+		If Not IsColumnNull("CRM_LF") Then
 			_ret.CRM_LF = CRM_LF
 			End If
-		If IsColumnNull("UFCRM_LF") Then
-			SetColumnNull("UFCRM_LF")
-			Else
+		If Not IsColumnNull("UFCRM_LF") Then
 			_ret.UFCRM_LF = UFCRM_LF
 			End If
-		If IsColumnNull("TipoCesSind_LF") Then
-			SetColumnNull("TipoCesSind_LF")
-			Else
+		If Not IsColumnNull("TipoCesSind_LF") Then
 			_ret.TipoCesSind_LF = TipoCesSind_LF
 			End If
-		If IsColumnNull("CnpjCesSind_LF") Then
-			SetColumnNull("CnpjCesSind_LF")
-			Else
+		If Not IsColumnNull("CnpjCesSind_LF") Then
 			_ret.CnpjCesSind_LF = CnpjCesSind_LF
 			End If
-		If IsColumnNull("InfOnusRemun_LF") Then
-			SetColumnNull("InfOnusRemun_LF")
-			Else
+		If Not IsColumnNull("InfOnusRemun_LF") Then
 			_ret.InfOnusRemun_LF = InfOnusRemun_LF
 			End If
-		If IsColumnNull("IndEfRetroativo_LF") Then
-			SetColumnNull("IndEfRetroativo_LF")
-			Else
+		If Not IsColumnNull("IndEfRetroativo_LF") Then
 			_ret.IndEfRetroativo_LF = IndEfRetroativo_LF
 			End If
-		If IsColumnNull("InicioEstab_LF") Then
-			SetColumnNull("InicioEstab_LF")
-			Else
+		If Not IsColumnNull("InicioEstab_LF") Then
 			_ret.InicioEstab_LF = InicioEstab_LF
 			End If
-		If IsColumnNull("TerminoEstab_LF") Then
-			SetColumnNull("TerminoEstab_LF")
-			Else
+		If Not IsColumnNull("TerminoEstab_LF") Then
 			_ret.TerminoEstab_LF = TerminoEstab_LF
 			End If
-		If IsColumnNull("DataAltMot_LF") Then
-			SetColumnNull("DataAltMot_LF")
-			Else
+		If Not IsColumnNull("DataAltMot_LF") Then
 			_ret.DataAltMot_LF = DataAltMot_LF
 			End If
-		If IsColumnNull("DataAlt_LF") Then
-			SetColumnNull("DataAlt_LF")
-			Else
+		If Not IsColumnNull("DataAlt_LF") Then
 			_ret.DataAlt_LF = DataAlt_LF
 			End If
-		If IsColumnNull("UsrAlt_LF") Then
-			SetColumnNull("UsrAlt_LF")
-			Else
+		If Not IsColumnNull("UsrAlt_LF") Then
 			_ret.UsrAlt_LF = UsrAlt_LF
 			End If
-		If IsColumnNull("DataAnoAqFer_LF") Then
-			SetColumnNull("DataAnoAqFer_LF")
-			Else
+		If Not IsColumnNull("DataAnoAqFer_LF") Then
 			_ret.DataAnoAqFer_LF = DataAnoAqFer_LF
 			End If
-		If IsColumnNull("NumFer_LF") Then
-			SetColumnNull("NumFer_LF")
-			Else
+		If Not IsColumnNull("NumFer_LF") Then
 			_ret.NumFer_LF = NumFer_LF
 			End If
 			' NumMot_LF is part of the key and is copied with no null check, like NumCapRH_LF and
 			' Num_LF.
 			_ret.NumMot_LF = NumMot_LF
-		If IsColumnNull("OrigemAlteracao_LF") Then
-			SetColumnNull("OrigemAlteracao_LF")
-			Else
+		If Not IsColumnNull("OrigemAlteracao_LF") Then
 			_ret.OrigemAlteracao_LF = OrigemAlteracao_LF
 			End If
-		If IsColumnNull("NumProcesso_LF") Then
-			SetColumnNull("NumProcesso_LF")
-			Else
+		If Not IsColumnNull("NumProcesso_LF") Then
 			_ret.NumProcesso_LF = NumProcesso_LF
 			End If
-		If IsColumnNull("NumCapRhAnt_LF") Then
-			SetColumnNull("NumCapRhAnt_LF")
-			Else
+		If Not IsColumnNull("NumCapRhAnt_LF") Then
 			_ret.NumCapRhAnt_LF = NumCapRhAnt_LF
 			End If
-		If IsColumnNull("NumAnt_LF") Then
-			SetColumnNull("NumAnt_LF")
-			Else
+		If Not IsColumnNull("NumAnt_LF") Then
 			_ret.NumAnt_LF = NumAnt_LF
 			End If
-		If IsColumnNull("NumMotAnt_LF") Then
-			SetColumnNull("NumMotAnt_LF")
-			Else
+		If Not IsColumnNull("NumMotAnt_LF") Then
 			_ret.NumMotAnt_LF = NumMotAnt_LF
 			End If
 			' QtdeDiasEmpresa_LF is copied with no null check, matching how AddNew treats it.
 			_ret.QtdeDiasEmpresa_LF = QtdeDiasEmpresa_LF
-		If IsColumnNull("ProrrogaLicMaternidade_Lf") Then
-			SetColumnNull("ProrrogaLicMaternidade_Lf")
-			Else
+		If Not IsColumnNull("ProrrogaLicMaternidade_Lf") Then
 			_ret.ProrrogaLicMaternidade_Lf = ProrrogaLicMaternidade_Lf
 			End If
 		End If

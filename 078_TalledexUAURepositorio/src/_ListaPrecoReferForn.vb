@@ -1938,9 +1938,7 @@ Public MustInherit Class _ListaPrecoReferForn
 
         ' For a null column the info field is not assigned and keeps its default. Callers
         ' cannot tell a null from a stored default by the value alone.
-        If MyBase.IsColumnNull(ColumnNames.Email_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.Email_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Email_lprf) Then
             objListaPrecoReferFornInfo.Email_lprf = Email_lprf
         End If
 
@@ -1948,44 +1946,32 @@ Public MustInherit Class _ListaPrecoReferForn
         objListaPrecoReferFornInfo.DataAlt_lprf = DataAlt_lprf
         objListaPrecoReferFornInfo.Status_lprf = Status_lprf
 
-        If MyBase.IsColumnNull(ColumnNames.ValorMinPedFOB_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.ValorMinPedFOB_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.ValorMinPedFOB_lprf) Then
             objListaPrecoReferFornInfo.ValorMinPedFOB_lprf = ValorMinPedFOB_lprf
         End If
 
 
-        If MyBase.IsColumnNull(ColumnNames.ValorMinPedCIF_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.ValorMinPedCIF_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.ValorMinPedCIF_lprf) Then
             objListaPrecoReferFornInfo.ValorMinPedCIF_lprf = ValorMinPedCIF_lprf
         End If
 
 
-        If MyBase.IsColumnNull(ColumnNames.DataInicio_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.DataInicio_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.DataInicio_lprf) Then
             objListaPrecoReferFornInfo.DataInicio_lprf = DataInicio_lprf
         End If
 
 
-        If MyBase.IsColumnNull(ColumnNames.DataTermino_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.DataTermino_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.DataTermino_lprf) Then
             objListaPrecoReferFornInfo.DataTermino_lprf = DataTermino_lprf
         End If
 
 
-        If MyBase.IsColumnNull(ColumnNames.Contato_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.Contato_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Contato_lprf) Then
             objListaPrecoReferFornInfo.Contato_lprf = Contato_lprf
         End If
 
 
-        If MyBase.IsColumnNull(ColumnNames.FoneContato_lprf) Then
-            MyBase.SetColumnNull(ColumnNames.FoneContato_lprf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.FoneContato_lprf) Then
             objListaPrecoReferFornInfo.FoneContato_lprf = FoneContato_lprf
         End If
 

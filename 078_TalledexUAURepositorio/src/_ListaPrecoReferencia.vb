@@ -2873,64 +2873,42 @@ Public MustInherit Class _ListaPrecoReferencia
             objListaPrecoReferenciaInfo.Descricao_lpr = Me.Descricao_lpr
             ' Null columns are not copied, so the transfer object keeps its own default for
             ' that field.
-            If Me.IsColumnNull(ColumnNames.CondPgto_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.CondPgto_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CondPgto_lpr) Then
                 objListaPrecoReferenciaInfo.CondPgto_lpr = Me.CondPgto_lpr
             End If
             objListaPrecoReferenciaInfo.Status_lpr = Me.Status_lpr
             objListaPrecoReferenciaInfo.DataVal_lpr = Me.DataVal_lpr
             objListaPrecoReferenciaInfo.DataAlt_lpr = Me.DataAlt_lpr
             objListaPrecoReferenciaInfo.UrsAlt_lpr = Me.UrsAlt_lpr
-            If Me.IsColumnNull(ColumnNames.Anexos_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_lpr) Then
                 objListaPrecoReferenciaInfo.Anexos_lpr = Me.Anexos_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.Objeto_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.Objeto_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Objeto_lpr) Then
                 objListaPrecoReferenciaInfo.Objeto_lpr = Me.Objeto_lpr
             End If
             objListaPrecoReferenciaInfo.Tipo_lpr = Me.Tipo_lpr
-            If Me.IsColumnNull(ColumnNames.UFEntrega_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.UFEntrega_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UFEntrega_lpr) Then
                 objListaPrecoReferenciaInfo.UFEntrega_lpr = Me.UFEntrega_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.CodServFrete_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.CodServFrete_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodServFrete_lpr) Then
                 objListaPrecoReferenciaInfo.CodServFrete_lpr = Me.CodServFrete_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.ControlaEst_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.ControlaEst_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ControlaEst_lpr) Then
                 objListaPrecoReferenciaInfo.ControlaEst_lpr = Me.ControlaEst_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.AcompEntrega_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.AcompEntrega_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.AcompEntrega_lpr) Then
                 objListaPrecoReferenciaInfo.AcompEntrega_lpr = Me.AcompEntrega_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.RegraDiasPgto_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.RegraDiasPgto_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.RegraDiasPgto_lpr) Then
                 objListaPrecoReferenciaInfo.RegraDiasPgto_lpr = Me.RegraDiasPgto_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.DiasPagamento_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.DiasPagamento_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DiasPagamento_lpr) Then
                 objListaPrecoReferenciaInfo.DiasPagamento_lpr = Me.DiasPagamento_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.TextoEmail_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.TextoEmail_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TextoEmail_lpr) Then
                 objListaPrecoReferenciaInfo.TextoEmail_lpr = Me.TextoEmail_lpr
             End If
-            If Me.IsColumnNull(ColumnNames.AtualizarPrecoMeta_lpr) Then
-                MyBase.SetColumnNull(ColumnNames.AtualizarPrecoMeta_lpr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.AtualizarPrecoMeta_lpr) Then
                 objListaPrecoReferenciaInfo.AtualizarPrecoMeta_lpr = Me.AtualizarPrecoMeta_lpr
             End If
         End If

@@ -1123,9 +1123,7 @@ Public MustInherit Class _LocalArmazenamento
             objResult.AtInat_LocArm = Me.AtInat_LocArm
             ' A null Anexos_LocArm is not copied into objResult, so objResult.Anexos_LocArm is
             ' left unassigned.
-            If Me.IsColumnNull("Anexos_LocArm") Then
-                Me.SetColumnNull("Anexos_LocArm")
-            Else
+            If Not Me.IsColumnNull("Anexos_LocArm") Then
                 objResult.Anexos_LocArm = Me.Anexos_LocArm
             End If
             objResult.UsrAlt_LocArm = Me.UsrAlt_LocArm

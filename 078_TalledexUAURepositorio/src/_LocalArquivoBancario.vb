@@ -1757,19 +1757,13 @@ Public MustInherit Class _LocalArquivoBancario
 
 			' A null optional column leaves the matching info property unset rather than
 			' copying a value.
-			If Me.IsColumnNull("NomeArquivo_clab") Then
-				Me.SetColumnNull("NomeArquivo_clab")
-			Else
+			If Not Me.IsColumnNull("NomeArquivo_clab") Then
 				objLocalArquivoBancarioInfo.NomeArquivo_clab = Me.NomeArquivo_clab
 			End If
-			If Me.IsColumnNull("CaminhoRemessa_clab") Then
-				Me.SetColumnNull("CaminhoRemessa_clab")
-			Else
+			If Not Me.IsColumnNull("CaminhoRemessa_clab") Then
 				objLocalArquivoBancarioInfo.CaminhoRemessa_clab = Me.CaminhoRemessa_clab
 			End If
-			If Me.IsColumnNull("CaminhoRetorno_clab") Then
-				Me.SetColumnNull("CaminhoRetorno_clab")
-			Else
+			If Not Me.IsColumnNull("CaminhoRetorno_clab") Then
 				objLocalArquivoBancarioInfo.CaminhoRetorno_clab = Me.CaminhoRetorno_clab
 			End If
 			objLocalArquivoBancarioInfo.UsrCad_clab = Me.UsrCad_clab

@@ -1307,9 +1307,7 @@ Public MustInherit Class _LocalAtendimentoFila
       objLocalAtendimentoFilaInfo.UsrCad_std = Me.UsrCad_std
       objLocalAtendimentoFilaInfo.AtInat_std = Me.AtInat_std
       ' NumLca_std is copied only when its column is not null.
-      If Me.IsColumnNull(_LocalAtendimentoFila.ColumnNames.NumLca_std) Then
-        Me.SetColumnNull(_LocalAtendimentoFila.ColumnNames.NumLca_std)
-      Else
+      If Not Me.IsColumnNull(_LocalAtendimentoFila.ColumnNames.NumLca_std) Then
         objLocalAtendimentoFilaInfo.NumLca_std = Me.NumLca_std
       End If
       

@@ -1471,14 +1471,10 @@ Public MustInherit Class _LocalAtendimentoFilaCorretor
 
         	' A null NumPptAtend_sfc or HoraIni_sfc leaves the Info field at its default value, so
         	' callers cannot tell null from that default in the returned object.
-        	If Me.IsColumnNull(ColumnNames.NumPptAtend_sfc) Then
-				Me.SetColumnNull(ColumnNames.NumPptAtend_sfc)
-        	Else
+        	If Not Me.IsColumnNull(ColumnNames.NumPptAtend_sfc) Then
                 objLocalAtendimentoFilaCorretorInfo.NumPptAtend_sfc = Me.NumPptAtend_sfc
 			End If
-        	If Me.IsColumnNull(ColumnNames.HoraIni_sfc) Then
-				Me.SetColumnNull(ColumnNames.HoraIni_sfc)
-        	Else
+        	If Not Me.IsColumnNull(ColumnNames.HoraIni_sfc) Then
                 objLocalAtendimentoFilaCorretorInfo.HoraIni_sfc = Me.HoraIni_sfc
 			End If
 		End If

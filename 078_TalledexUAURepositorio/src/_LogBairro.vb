@@ -915,9 +915,7 @@ Inherits SqlClientEntity
             GetInfoData.NumBrr_logBrr = NumBrr_logBrr
             GetInfoData.NumLogr_logBrr = NumLogr_logBrr
 
-            If Me.IsColumnNull("CodigoDNE_logBrr") Then
-                MyBase.SetColumnNull("CodigoDNE_logBrr")
-            Else
+            If Not Me.IsColumnNull("CodigoDNE_logBrr") Then
                 GetInfoData.CodigoDNE_logBrr = CodigoDNE_logBrr
             End If
 

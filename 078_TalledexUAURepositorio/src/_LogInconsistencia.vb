@@ -963,48 +963,32 @@ Public MustInherit Class _LogInconsistencia
             objLogInconsistenciaInfo.DataCad_logi = Me.DataCad_logi
             ' Null optional columns are not copied. The info object's value for that column is
             ' left as it was when the object was created.
-            If MyBase.IsColumnNull("Descr_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.Descr_logi)
-            Else
+            If Not MyBase.IsColumnNull("Descr_logi") Then
                 objLogInconsistenciaInfo.Descr_logi = Me.Descr_logi
             End If
-            If MyBase.IsColumnNull("Atividade_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.Atividade_logi)
-            Else
+            If Not MyBase.IsColumnNull("Atividade_logi") Then
                 objLogInconsistenciaInfo.Atividade_logi = Me.Atividade_logi
             End If
-            If MyBase.IsColumnNull("Objeto_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.Objeto_logi)
-            Else
+            If Not MyBase.IsColumnNull("Objeto_logi") Then
                 objLogInconsistenciaInfo.Objeto_logi = Me.Objeto_logi
             End If
-            If MyBase.IsColumnNull("Computador_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.Computador_logi)
-            Else
+            If Not MyBase.IsColumnNull("Computador_logi") Then
                 objLogInconsistenciaInfo.Computador_logi = Me.Computador_logi
             End If
-            If MyBase.IsColumnNull("SistemaOper_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.SistemaOper_logi)
-            Else
+            If Not MyBase.IsColumnNull("SistemaOper_logi") Then
                 objLogInconsistenciaInfo.SistemaOper_logi = Me.SistemaOper_logi
             End If
-            If MyBase.IsColumnNull("ChaveRegAtual_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.ChaveRegAtual_logi)
-            Else
+            If Not MyBase.IsColumnNull("ChaveRegAtual_logi") Then
                 objLogInconsistenciaInfo.ChaveRegAtual_logi = Me.ChaveRegAtual_logi
             End If
             ' Modulo_logi and NumVer_logi are copied without a null test, like the other
             ' required columns.
             objLogInconsistenciaInfo.Modulo_logi = Me.Modulo_logi
             objLogInconsistenciaInfo.NumVer_logi = Me.NumVer_logi
-            If MyBase.IsColumnNull("SqlServer_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.SqlServer_logi)
-            Else
+            If Not MyBase.IsColumnNull("SqlServer_logi") Then
                 objLogInconsistenciaInfo.SqlServer_logi = Me.SqlServer_logi
             End If
-            If MyBase.IsColumnNull("BancoTipoProducao_logi") Then
-                MyBase.SetColumnNull(objLogInconsistenciaInfo.ColumnNames.BancoTipoProducao_logi)
-            Else
+            If Not MyBase.IsColumnNull("BancoTipoProducao_logi") Then
                 objLogInconsistenciaInfo.BancoTipoProducao_logi = Me.BancoTipoProducao_logi
             End If
         End If

@@ -1665,25 +1665,17 @@ Public MustInherit Class _LogPermissao
         objLogPermissaoInfo.DataCad_LogPerm = Me.DataCad_LogPerm
         ' Null optional columns are left unset on the returned info object. Callers should check
         ' for null there rather than trust a default value.
-        If MyBase.IsColumnNull("Empresa_LogPerm") Then
-            MyBase.SetColumnNull("Empresa_LogPerm")
-            Else
+        If Not MyBase.IsColumnNull("Empresa_LogPerm") Then
             objLogPermissaoInfo.Empresa_LogPerm = Me.Empresa_LogPerm
             End If
-        If MyBase.IsColumnNull("Obra_LogPerm") Then
-            MyBase.SetColumnNull("Obra_LogPerm")
-            Else
+        If Not MyBase.IsColumnNull("Obra_LogPerm") Then
             objLogPermissaoInfo.Obra_LogPerm = Me.Obra_LogPerm
             End If
         objLogPermissaoInfo.Prog_LogPerm = Me.Prog_LogPerm
-        If MyBase.IsColumnNull("UsrPerm_LogPerm") Then
-            MyBase.SetColumnNull("UsrPerm_LogPerm")
-            Else
+        If Not MyBase.IsColumnNull("UsrPerm_LogPerm") Then
             objLogPermissaoInfo.UsrPerm_LogPerm = Me.UsrPerm_LogPerm
             End If
-        If MyBase.IsColumnNull("Grupo_LogPerm") Then
-            MyBase.SetColumnNull("Grupo_LogPerm")
-            Else
+        If Not MyBase.IsColumnNull("Grupo_LogPerm") Then
             objLogPermissaoInfo.Grupo_LogPerm = Me.Grupo_LogPerm
             End If
         End If

@@ -1574,9 +1574,7 @@ Public MustInherit Class _LogReconhecimentoControleFinanceiro
             oLogReconhecimentoControleFinanceiroInfo.UsrCad_lrcf = CType(Me.UsrCad_lrcf, String)
             oLogReconhecimentoControleFinanceiroInfo.DataCad_lrcf = CType(Me.DataCad_lrcf, DateTime)
             ' When Obs_lrcf is NULL, the info object's Obs_lrcf is left as constructed.
-            If (Me.IsColumnNull(ColumnNames.Obs_lrcf)) Then
-                Me.SetColumnNull(ColumnNames.Obs_lrcf)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obs_lrcf) Then
                 oLogReconhecimentoControleFinanceiroInfo.Obs_lrcf = CType(Me.Obs_lrcf, String)
             End If
 

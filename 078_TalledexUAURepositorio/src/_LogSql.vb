@@ -1520,13 +1520,13 @@ Public MustInherit Class _LogSql
             objLogSqlInfo.NumModulo_LogSQL = Me.NumModulo_LogSQL
             ' When UsuarioUAU_LogSQL or Origem_LogSQL is null, the matching field in the
             ' returned info is left unassigned.
-            If Me.IsColumnNull("UsuarioUAU_LogSQL") Then Me.SetColumnNull(Repositorio.LogSql.ColumnNames.UsuarioUAU_LogSQL) Else objLogSqlInfo.UsuarioUAU_LogSQL = Me.UsuarioUAU_LogSQL
+            If Not Me.IsColumnNull("UsuarioUAU_LogSQL") Then objLogSqlInfo.UsuarioUAU_LogSQL = Me.UsuarioUAU_LogSQL
             objLogSqlInfo.DataHora_LogSQL = Me.DataHora_LogSQL
             objLogSqlInfo.ExecutouSucesso_LogSQL = Me.ExecutouSucesso_LogSQL
             objLogSqlInfo.Assincrono_LogSQL = Me.Assincrono_LogSQL
             objLogSqlInfo.Duracao_LogSQL = Me.Duracao_LogSQL
             objLogSqlInfo.SQL_LogSQL = Me.SQL_LogSQL
-            If Me.IsColumnNull("Origem_LogSQL") Then Me.SetColumnNull(Repositorio.LogSql.ColumnNames.Origem_LogSQL) Else objLogSqlInfo.Origem_LogSQL = Me.Origem_LogSQL
+            If Not Me.IsColumnNull("Origem_LogSQL") Then objLogSqlInfo.Origem_LogSQL = Me.Origem_LogSQL
 
         End If
 

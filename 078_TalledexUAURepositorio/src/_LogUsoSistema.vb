@@ -587,9 +587,7 @@ Public MustInherit Class _LogUsoSistema
             objLogUsoSistemaInfo.Qtdeuso_lus = Me.Qtdeuso_lus
             ' When the column is null the info's flag is not assigned and keeps the value a
             ' new LogUsoSistemaInfo starts with.
-            If MyBase.IsColumnNull(ColumnNames.BancoTipoProducao_lus) Then
-                MyBase.SetColumnNull(ColumnNames.BancoTipoProducao_lus)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.BancoTipoProducao_lus) Then
                 objLogUsoSistemaInfo.BancoTipoProducao_lus = BancoTipoProducao_lus
             End If
         End If

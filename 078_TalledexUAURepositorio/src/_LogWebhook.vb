@@ -1112,9 +1112,7 @@ Partial Public MustInherit Class _LogWebhook
             nlogwebhookInfo.Data_logwk = Me.Data_logwk
             nlogwebhookInfo.UrlRequest_logwk = Me.UrlRequest_logwk
             ' A null status leaves the info's StatusRequest_logwk unassigned.
-            If Me.IsColumnNull(ColumnNames.StatusRequest_logwk) Then
-                Me.SetColumnNull(ColumnNames.StatusRequest_logwk)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.StatusRequest_logwk) Then
                 nlogwebhookInfo.StatusRequest_logwk = Me.StatusRequest_logwk
             End If
 

@@ -970,30 +970,20 @@ Dim info As New LogradouroInfo()
 	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		info.Num_logr = Num_logr
 		' Null columns are not copied, so the matching info fields keep their defaults.
-		If MyBase.IsColumnNull("Desc_Logr") Then
-			MyBase.SetColumnNull("Desc_Logr")
-		Else
+		If Not MyBase.IsColumnNull("Desc_Logr") Then
 			info.Desc_Logr = Desc_Logr
 		End If
-		If MyBase.IsColumnNull("CEP_Logr") Then
-			MyBase.SetColumnNull("CEP_Logr")
-		Else
+		If Not MyBase.IsColumnNull("CEP_Logr") Then
 			info.CEP_Logr = CEP_Logr
 		End If
-		If MyBase.IsColumnNull("UsrCad_logr") Then
-			MyBase.SetColumnNull("UsrCad_logr")
-		Else
+		If Not MyBase.IsColumnNull("UsrCad_logr") Then
 			info.UsrCad_logr = UsrCad_logr
 		End If
-		If MyBase.IsColumnNull("DataCad_logr") Then
-			MyBase.SetColumnNull("DataCad_logr")
-		Else
+		If Not MyBase.IsColumnNull("DataCad_logr") Then
 			info.DataCad_logr = DataCad_logr
 		End If
 		info.AtInat_logr = AtInat_logr
-		If MyBase.IsColumnNull("SiglaCaixa_logr") Then
-			MyBase.SetColumnNull("SiglaCaixa_logr")
-		Else
+		If Not MyBase.IsColumnNull("SiglaCaixa_logr") Then
 			info.SiglaCaixa_logr = SiglaCaixa_logr
 		End If
 	End If

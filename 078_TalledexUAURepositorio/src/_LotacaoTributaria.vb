@@ -1615,51 +1615,32 @@ Public MustInherit Class _LotacaoTributaria
 
 			objLotacaoTributariaInfo.Num_LotTrib = Me.Num_LotTrib
 			objLotacaoTributariaInfo.EmpObr_LotTrib = Me.EmpObr_LotTrib
-			' A null column leaves the info's field at its default. SetColumnNull here acts on
-			' this entity, not on the info.
-			If(MyBase.IsColumnNull("CodObr_LotTrib")) Then
-				MyBase.SetColumnNull("CodObr_LotTrib")
-			Else
+			' A null column leaves the info's field at its default.
+			If Not MyBase.IsColumnNull("CodObr_LotTrib") Then
 				objLotacaoTributariaInfo.CodObr_LotTrib = Me.CodObr_LotTrib
 			End If
-			If(MyBase.IsColumnNull("DataInicio_LotTrib")) Then
-				MyBase.SetColumnNull("DataInicio_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("DataInicio_LotTrib") Then
 				objLotacaoTributariaInfo.DataInicio_LotTrib = Me.DataInicio_LotTrib
 			End If
-			If(MyBase.IsColumnNull("DataTermino_LotTrib")) Then
-				MyBase.SetColumnNull("DataTermino_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("DataTermino_LotTrib") Then
 				objLotacaoTributariaInfo.DataTermino_LotTrib = Me.DataTermino_LotTrib
 			End If
-			If(MyBase.IsColumnNull("TipoLotacao_LotTrib")) Then
-				MyBase.SetColumnNull("TipoLotacao_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("TipoLotacao_LotTrib") Then
 				objLotacaoTributariaInfo.TipoLotacao_LotTrib = Me.TipoLotacao_LotTrib
 			End If
-			If(MyBase.IsColumnNull("Fpas_LotTrib")) Then
-				MyBase.SetColumnNull("Fpas_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("Fpas_LotTrib") Then
 				objLotacaoTributariaInfo.Fpas_LotTrib = Me.Fpas_LotTrib
 			End If
-			If(MyBase.IsColumnNull("CodTercs_LotTrib")) Then
-				MyBase.SetColumnNull("CodTercs_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("CodTercs_LotTrib") Then
 				objLotacaoTributariaInfo.CodTercs_LotTrib = Me.CodTercs_LotTrib
 			End If
-			If(MyBase.IsColumnNull("CodTercsSusp_LotTrib")) Then
-				MyBase.SetColumnNull("CodTercsSusp_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("CodTercsSusp_LotTrib") Then
 				objLotacaoTributariaInfo.CodTercsSusp_LotTrib = Me.CodTercsSusp_LotTrib
 			End If
-			If(MyBase.IsColumnNull("Contratante_LotTrib")) Then
-				MyBase.SetColumnNull("Contratante_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("Contratante_LotTrib") Then
 				objLotacaoTributariaInfo.Contratante_LotTrib = Me.Contratante_LotTrib
 			End If
-			If(MyBase.IsColumnNull("Proprietario_LotTrib")) Then
-				MyBase.SetColumnNull("Proprietario_LotTrib")
-			Else
+			If Not MyBase.IsColumnNull("Proprietario_LotTrib") Then
 				objLotacaoTributariaInfo.Proprietario_LotTrib = Me.Proprietario_LotTrib
 			End If
 			' These two columns are read without a null check.

@@ -2099,65 +2099,46 @@ Public MustInherit Class _LoteEvento
 
             infoData.DtGeracao_lotEvt = Me.DtGeracao_lotEvt
 
-            ' When a column is null, its member on the info object keeps its default. The null
-            ' is set again on this entity's current row, not on infoData.
-            If IsColumnNull("DtEnvio_lotEvt") Then
-                SetColumnNull("DtEnvio_lotEvt")
-            Else
+            ' When a column is null, its member on the info object keeps its default.
+            If Not IsColumnNull("DtEnvio_lotEvt") Then
                 infoData.DtEnvio_lotEvt = Me.DtEnvio_lotEvt
             End If
 
-            If IsColumnNull("DtRecepcao_lotEvt") Then
-                SetColumnNull("DtRecepcao_lotEvt")
-            Else
+            If Not IsColumnNull("DtRecepcao_lotEvt") Then
                 infoData.DtRecepcao_lotEvt = Me.DtRecepcao_lotEvt
             End If
 
             infoData.VerAplRec_lotEvt = Me.VerAplRec_lotEvt
 
-            If IsColumnNull("ProtocoloEnvio_lotEvt") Then
-                SetColumnNull("ProtocoloEnvio_lotEvt")
-            Else
+            If Not IsColumnNull("ProtocoloEnvio_lotEvt") Then
                 infoData.ProtocoloEnvio_lotEvt = Me.ProtocoloEnvio_lotEvt
             End If
 
             infoData.GrupoEvento_lotEvt = Me.GrupoEvento_lotEvt
 
-            If IsColumnNull("TempoProcessamento_lotEvt") Then
-                SetColumnNull("TempoProcessamento_lotEvt")
-            Else
+            If Not IsColumnNull("TempoProcessamento_lotEvt") Then
                 infoData.TempoProcessamento_lotEvt = Me.TempoProcessamento_lotEvt
             End If
 
-            If IsColumnNull("StatusEnvio_lotEvt") Then
-                SetColumnNull("StatusEnvio_lotEvt")
-            Else
+            If Not IsColumnNull("StatusEnvio_lotEvt") Then
                 infoData.StatusEnvio_lotEvt = Me.StatusEnvio_lotEvt
             End If
 
-            If IsColumnNull("StatusProcessamento_lotEvt") Then
-                SetColumnNull("StatusProcessamento_lotEvt")
-            Else
+            If Not IsColumnNull("StatusProcessamento_lotEvt") Then
                 infoData.StatusProcessamento_lotEvt = Me.StatusProcessamento_lotEvt
             End If
 
             infoData.UsrAlt_lotEvt = Me.UsrAlt_lotEvt
 
-            If IsColumnNull("CnpjCpfTransmissor_lotEvt") Then
-                SetColumnNull("CnpjCpfTransmissor_lotEvt")
-            Else
+            If Not IsColumnNull("CnpjCpfTransmissor_lotEvt") Then
                 infoData.CnpjCpfTransmissor_lotEvt = Me.CnpjCpfTransmissor_lotEvt
             End If
 
-            If IsColumnNull("CodEmp_lotEvt") Then
-                SetColumnNull("CodEmp_lotEvt")
-            Else
+            If Not IsColumnNull("CodEmp_lotEvt") Then
                 infoData.CodEmp_lotEvt = Me.CodEmp_lotEvt
             End If
 
-            If IsColumnNull("XmlRetorno_lotEvt") Then
-                SetColumnNull("XmlRetorno_lotEvt")
-            Else
+            If Not IsColumnNull("XmlRetorno_lotEvt") Then
                 infoData.XmlRetorno_lotEvt = Me.XmlRetorno_lotEvt
             End If
 

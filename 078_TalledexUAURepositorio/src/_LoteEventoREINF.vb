@@ -2103,36 +2103,24 @@ Public MustInherit Class _LoteEventoREINF
 			objDTO.DataGeracao_loevtr = Me.DataGeracao_loevtr
 			' For NULL columns, the DTO field is left as a new DTO has it, and no value is
 			' copied.
-			If Me.IsColumnNull("DataEnvio_loevtr") Then
-				Me.SetColumnNull("DataEnvio_loevtr")
-			Else
+			If Not Me.IsColumnNull("DataEnvio_loevtr") Then
 				objDTO.DataEnvio_loevtr = Me.DataEnvio_loevtr
 			End If
-			If Me.IsColumnNull("DataRecepcao_loevtr") Then
-				Me.SetColumnNull("DataRecepcao_loevtr")
-			Else
+			If Not Me.IsColumnNull("DataRecepcao_loevtr") Then
 				objDTO.DataRecepcao_loevtr = Me.DataRecepcao_loevtr
 			End If
 			objDTO.VerAplRec_loevtr = Me.VerAplRec_loevtr
-			If Me.IsColumnNull("ProtocoloEnvio_loevtr") Then
-				Me.SetColumnNull("ProtocoloEnvio_loevtr")
-			Else
+			If Not Me.IsColumnNull("ProtocoloEnvio_loevtr") Then
 				objDTO.ProtocoloEnvio_loevtr = Me.ProtocoloEnvio_loevtr
 			End If
 			objDTO.GrupoEvento_loevtr = Me.GrupoEvento_loevtr
-			If Me.IsColumnNull("TempoProcessamento_loevtr") Then
-				Me.SetColumnNull("TempoProcessamento_loevtr")
-			Else
+			If Not Me.IsColumnNull("TempoProcessamento_loevtr") Then
 				objDTO.TempoProcessamento_loevtr = Me.TempoProcessamento_loevtr
 			End If
-			If Me.IsColumnNull("StatusEnvio_loevtr") Then
-				Me.SetColumnNull("StatusEnvio_loevtr")
-			Else
+			If Not Me.IsColumnNull("StatusEnvio_loevtr") Then
 				objDTO.StatusEnvio_loevtr = Me.StatusEnvio_loevtr
 			End If
-			If Me.IsColumnNull("StatusProcessamento_loevtr") Then
-				Me.SetColumnNull("StatusProcessamento_loevtr")
-			Else
+			If Not Me.IsColumnNull("StatusProcessamento_loevtr") Then
 				objDTO.StatusProcessamento_loevtr = Me.StatusProcessamento_loevtr
 			End If
 			objDTO.UsrCad_loevtr = Me.UsrCad_loevtr

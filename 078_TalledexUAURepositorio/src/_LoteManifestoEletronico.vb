@@ -998,14 +998,10 @@ Public MustInherit Class _LoteManifestoEletronico
             objLoteManifestoEletronicoInfo.DataGeracao_loevtr = Me.DataGeracao_loevtr
             ' A null date is not copied, so that field keeps whatever a new info object starts
             ' with.
-            If MyBase.IsColumnNull(_LoteManifestoEletronico.ColumnNames.DataEnvio_loevtr) Then
-                MyBase.SetColumnNull(_LoteManifestoEletronico.ColumnNames.DataEnvio_loevtr)
-            Else
+            If Not MyBase.IsColumnNull(_LoteManifestoEletronico.ColumnNames.DataEnvio_loevtr) Then
                 objLoteManifestoEletronicoInfo.DataEnvio_loevtr = Me.DataEnvio_loevtr
             End If
-            If MyBase.IsColumnNull(_LoteManifestoEletronico.ColumnNames.DataRecepcao_loevtr) Then
-                MyBase.SetColumnNull(_LoteManifestoEletronico.ColumnNames.DataRecepcao_loevtr)
-            Else
+            If Not MyBase.IsColumnNull(_LoteManifestoEletronico.ColumnNames.DataRecepcao_loevtr) Then
                 objLoteManifestoEletronicoInfo.DataRecepcao_loevtr = Me.DataRecepcao_loevtr
             End If
         End If

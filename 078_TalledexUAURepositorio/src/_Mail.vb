@@ -1738,9 +1738,7 @@ Public MustInherit Class _Mail
             objMailInfo.From_mail = Me.From_mail
             objMailInfo.Dthrsend_mail = Me.Dthrsend_mail
             ' A NULL Dthrread_mail is left unset on the info rather than read as a DateTime.
-            If Me.IsColumnNull(ColumnNames.Dthrread_mail) Then
-                Me.SetColumnNull(ColumnNames.Dthrread_mail)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Dthrread_mail) Then
                 objMailInfo.Dthrread_mail = Me.Dthrread_mail
             End If
             objMailInfo.Msg_mail = Me.Msg_mail

@@ -1754,15 +1754,11 @@ Public MustInherit Class _ManifestoEletronicoValePedagio
                 infoOBJ.DocumentoPagador_mevp = Me.DocumentoPagador_mevp
 
                 ' A NULL optional column leaves the info property unassigned, at its default.
-                If .IsColumnNull(ColumnNames.NumeroComprovante_mevp) Then
-                    .SetColumnNull(ColumnNames.NumeroComprovante_mevp)
-                Else
+                If Not .IsColumnNull(ColumnNames.NumeroComprovante_mevp) Then
                     infoOBJ.NumeroComprovante_mevp = Me.NumeroComprovante_mevp
                 End If
 
-                If .IsColumnNull(ColumnNames.TipoValePedagio_mevp) Then
-                    .SetColumnNull(ColumnNames.TipoValePedagio_mevp)
-                Else
+                If Not .IsColumnNull(ColumnNames.TipoValePedagio_mevp) Then
                     infoOBJ.TipoValePedagio_mevp = Me.TipoValePedagio_mevp
                 End If
 

@@ -527,11 +527,8 @@ Partial Public MustInherit Class _ManifestoEletronico
             objManifestoEletronicoInfo.DataEmis_me = Me.DataEmis_me
 
             ' For a null column the info property is not assigned and keeps its default, so
-            ' the caller gets no value for that field. The SetColumnNull call acts on this
-            ' recordset's current row, not on the returned object.
-            If Me.IsColumnNull(ColumnNames.DataViagem_me) Then
-                Me.SetColumnNull(ColumnNames.DataViagem_me)
-            Else
+            ' the caller gets no value for that field.
+            If Not Me.IsColumnNull(ColumnNames.DataViagem_me) Then
                 objManifestoEletronicoInfo.DataViagem_me = Me.DataViagem_me
             End If
 
@@ -541,9 +538,7 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.TipoEmitente_me = Me.TipoEmitente_me
 
-            If Me.IsColumnNull(ColumnNames.TipoTransportador_me) Then
-                Me.SetColumnNull(ColumnNames.TipoTransportador_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoTransportador_me) Then
                 objManifestoEletronicoInfo.TipoTransportador_me = Me.TipoTransportador_me
             End If
 
@@ -559,15 +554,11 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.NumLogrLogBrr_me = Me.NumLogrLogBrr_me
 
-            If Me.IsColumnNull(ColumnNames.NumEnd_me) Then
-                Me.SetColumnNull(ColumnNames.NumEnd_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumEnd_me) Then
                 objManifestoEletronicoInfo.NumEnd_me = Me.NumEnd_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.Compl_me) Then
-                Me.SetColumnNull(ColumnNames.Compl_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Compl_me) Then
                 objManifestoEletronicoInfo.Compl_me = Me.Compl_me
             End If
 
@@ -577,43 +568,31 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.InscrEst_me = Me.InscrEst_me
 
-            If Me.IsColumnNull(ColumnNames.RNTRC_me) Then
-                Me.SetColumnNull(ColumnNames.RNTRC_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.RNTRC_me) Then
                 objManifestoEletronicoInfo.RNTRC_me = Me.RNTRC_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodAgendPorto_me) Then
-                Me.SetColumnNull(ColumnNames.CodAgendPorto_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodAgendPorto_me) Then
                 objManifestoEletronicoInfo.CodAgendPorto_me = Me.CodAgendPorto_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodigoInternoVeiculo_me) Then
-                Me.SetColumnNull(ColumnNames.CodigoInternoVeiculo_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodigoInternoVeiculo_me) Then
                 objManifestoEletronicoInfo.CodigoInternoVeiculo_me = Me.CodigoInternoVeiculo_me
             End If
 
             objManifestoEletronicoInfo.PlacaVeiculo_me = Me.PlacaVeiculo_me
 
-            If Me.IsColumnNull(ColumnNames.RenavanVeiculo_me) Then
-                Me.SetColumnNull(ColumnNames.RenavanVeiculo_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.RenavanVeiculo_me) Then
                 objManifestoEletronicoInfo.RenavanVeiculo_me = Me.RenavanVeiculo_me
             End If
 
             objManifestoEletronicoInfo.TaraVeiculo_me = Me.TaraVeiculo_me
 
-            If Me.IsColumnNull(ColumnNames.CapacidadeKGVeiculo_me) Then
-                Me.SetColumnNull(ColumnNames.CapacidadeKGVeiculo_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CapacidadeKGVeiculo_me) Then
                 objManifestoEletronicoInfo.CapacidadeKGVeiculo_me = Me.CapacidadeKGVeiculo_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CapacidadeM3Veiculo_me) Then
-                Me.SetColumnNull(ColumnNames.CapacidadeM3Veiculo_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CapacidadeM3Veiculo_me) Then
                 objManifestoEletronicoInfo.CapacidadeM3Veiculo_me = Me.CapacidadeM3Veiculo_me
             End If
 
@@ -623,21 +602,15 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.ProprietarioNaoEhEmitente_me = Me.ProprietarioNaoEhEmitente_me
 
-            If Me.IsColumnNull(ColumnNames.RNTRCProprietario_me) Then
-                Me.SetColumnNull(ColumnNames.RNTRCProprietario_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.RNTRCProprietario_me) Then
                 objManifestoEletronicoInfo.RNTRCProprietario_me = Me.RNTRCProprietario_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.TipoProprietario_me) Then
-                Me.SetColumnNull(ColumnNames.TipoProprietario_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoProprietario_me) Then
                 objManifestoEletronicoInfo.TipoProprietario_me = Me.TipoProprietario_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodPesProprietario_me) Then
-                Me.SetColumnNull(ColumnNames.CodPesProprietario_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodPesProprietario_me) Then
                 objManifestoEletronicoInfo.CodPesProprietario_me = Me.CodPesProprietario_me
             End If
 
@@ -653,15 +626,11 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.PesoTotalCarga_me = Me.PesoTotalCarga_me
 
-            If Me.IsColumnNull(ColumnNames.InfoAdicionaisFisco_me) Then
-                Me.SetColumnNull(ColumnNames.InfoAdicionaisFisco_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.InfoAdicionaisFisco_me) Then
                 objManifestoEletronicoInfo.InfoAdicionaisFisco_me = Me.InfoAdicionaisFisco_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.InfoAdicionaisContribuinte_me) Then
-                Me.SetColumnNull(ColumnNames.InfoAdicionaisContribuinte_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.InfoAdicionaisContribuinte_me) Then
                 objManifestoEletronicoInfo.InfoAdicionaisContribuinte_me = Me.InfoAdicionaisContribuinte_me
             End If
 
@@ -671,45 +640,31 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.UsrCad_me = Me.UsrCad_me
 
-            If Me.IsColumnNull(ColumnNames.IdRegistro_me) Then
-                Me.SetColumnNull(ColumnNames.IdRegistro_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.IdRegistro_me) Then
                 objManifestoEletronicoInfo.IdRegistro_me = Me.IdRegistro_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodigoOrgaoRecepcao_me) Then
-                Me.SetColumnNull(ColumnNames.CodigoOrgaoRecepcao_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodigoOrgaoRecepcao_me) Then
                 objManifestoEletronicoInfo.CodigoOrgaoRecepcao_me = Me.CodigoOrgaoRecepcao_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.TipoAmbiente_me) Then
-                Me.SetColumnNull(ColumnNames.TipoAmbiente_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoAmbiente_me) Then
                 objManifestoEletronicoInfo.TipoAmbiente_me = Me.TipoAmbiente_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.TipoEvento_me) Then
-                Me.SetColumnNull(ColumnNames.TipoEvento_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoEvento_me) Then
                 objManifestoEletronicoInfo.TipoEvento_me = Me.TipoEvento_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.ReciboEntrega_me) Then
-                Me.SetColumnNull(ColumnNames.ReciboEntrega_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ReciboEntrega_me) Then
                 objManifestoEletronicoInfo.ReciboEntrega_me = Me.ReciboEntrega_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.ObsMDFe_me) Then
-                Me.SetColumnNull(ColumnNames.ObsMDFe_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObsMDFe_me) Then
                 objManifestoEletronicoInfo.ObsMDFe_me = Me.ObsMDFe_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.NumLote_me) Then
-                Me.SetColumnNull(ColumnNames.NumLote_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumLote_me) Then
                 objManifestoEletronicoInfo.NumLote_me = Me.NumLote_me
             End If
 
@@ -717,15 +672,11 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.CodNacaoVeiculo_me = Me.CodNacaoVeiculo_me
 
-            If Me.IsColumnNull(ColumnNames.JustificativaCancelamento_me) Then
-                Me.SetColumnNull(ColumnNames.JustificativaCancelamento_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.JustificativaCancelamento_me) Then
                 objManifestoEletronicoInfo.JustificativaCancelamento_me = Me.JustificativaCancelamento_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.ReciboEntregaEvento_me) Then
-                Me.SetColumnNull(ColumnNames.ReciboEntregaEvento_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ReciboEntregaEvento_me) Then
                 objManifestoEletronicoInfo.ReciboEntregaEvento_me = Me.ReciboEntregaEvento_me
             End If
 
@@ -733,63 +684,43 @@ Partial Public MustInherit Class _ManifestoEletronico
 
             objManifestoEletronicoInfo.CodNacaoCarregamento_me = Me.CodNacaoCarregamento_me
 
-            If Me.IsColumnNull(ColumnNames.ProtocoloAutorizacao_me) Then
-                Me.SetColumnNull(ColumnNames.ProtocoloAutorizacao_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ProtocoloAutorizacao_me) Then
                 objManifestoEletronicoInfo.ProtocoloAutorizacao_me = Me.ProtocoloAutorizacao_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CategoriaCombVeicular_me) Then
-                Me.SetColumnNull(ColumnNames.CategoriaCombVeicular_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CategoriaCombVeicular_me) Then
                 objManifestoEletronicoInfo.CategoriaCombVeicular_me = Me.CategoriaCombVeicular_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodigoInternoVeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.CodigoInternoVeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodigoInternoVeiculoReboque_me) Then
                 objManifestoEletronicoInfo.CodigoInternoVeiculoReboque_me = Me.CodigoInternoVeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.PlacaVeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.PlacaVeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.PlacaVeiculoReboque_me) Then
                 objManifestoEletronicoInfo.PlacaVeiculoReboque_me = Me.PlacaVeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.RenavanVeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.RenavanVeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.RenavanVeiculoReboque_me) Then
                 objManifestoEletronicoInfo.RenavanVeiculoReboque_me = Me.RenavanVeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.TaraVeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.TaraVeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TaraVeiculoReboque_me) Then
                 objManifestoEletronicoInfo.TaraVeiculoReboque_me = Me.TaraVeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CapacidadeKGVeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.CapacidadeKGVeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CapacidadeKGVeiculoReboque_me) Then
                 objManifestoEletronicoInfo.CapacidadeKGVeiculoReboque_me = Me.CapacidadeKGVeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.CapacidadeM3VeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.CapacidadeM3VeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CapacidadeM3VeiculoReboque_me) Then
                 objManifestoEletronicoInfo.CapacidadeM3VeiculoReboque_me = Me.CapacidadeM3VeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.UFVeiculoReboque_me) Then
-                Me.SetColumnNull(ColumnNames.UFVeiculoReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UFVeiculoReboque_me) Then
                 objManifestoEletronicoInfo.UFVeiculoReboque_me = Me.UFVeiculoReboque_me
             End If
 
-            If Me.IsColumnNull(ColumnNames.TipoCarroceriaReboque_me) Then
-                Me.SetColumnNull(ColumnNames.TipoCarroceriaReboque_me)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoCarroceriaReboque_me) Then
                 objManifestoEletronicoInfo.TipoCarroceriaReboque_me = Me.TipoCarroceriaReboque_me
             End If
 

@@ -232,81 +232,55 @@ Partial Public Class _Manutencao
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF
             objManutencaoInfo.Num_Mnt = Me.Num_Mnt
             objManutencaoInfo.NumPat_Mnt = Me.NumPat_Mnt
-            If Me.IsColumnNull(ColumnNames.Empresa_Mnt) Then
-                Me.SetColumnNull(ColumnNames.Empresa_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Empresa_Mnt) Then
                 objManutencaoInfo.Empresa_Mnt = Me.Empresa_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.Obra_Mnt) Then
-                Me.SetColumnNull(ColumnNames.Obra_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obra_Mnt) Then
                 objManutencaoInfo.Obra_Mnt = Me.Obra_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.CodLoc_Mnt) Then
-                Me.SetColumnNull(ColumnNames.CodLoc_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodLoc_Mnt) Then
                 objManutencaoInfo.CodLoc_Mnt = Me.CodLoc_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.UsrAprov_Mnt) Then
-                Me.SetColumnNull(ColumnNames.UsrAprov_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrAprov_Mnt) Then
                 objManutencaoInfo.UsrAprov_Mnt = Me.UsrAprov_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.DataAprov_mnt) Then
-                Me.SetColumnNull(ColumnNames.DataAprov_mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataAprov_mnt) Then
                 objManutencaoInfo.DataAprov_mnt = Me.DataAprov_mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.UsrReceb_Mnt) Then
-                Me.SetColumnNull(ColumnNames.UsrReceb_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrReceb_Mnt) Then
                 objManutencaoInfo.UsrReceb_Mnt = Me.UsrReceb_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.DataReceb_Mnt) Then
-                Me.SetColumnNull(ColumnNames.DataReceb_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataReceb_Mnt) Then
                 objManutencaoInfo.DataReceb_Mnt = Me.DataReceb_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.ObsReceb_Mnt) Then
-                Me.SetColumnNull(ColumnNames.ObsReceb_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObsReceb_Mnt) Then
                 objManutencaoInfo.ObsReceb_Mnt = Me.ObsReceb_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.UsrCad_Mnt) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_Mnt) Then
                 objManutencaoInfo.UsrCad_Mnt = Me.UsrCad_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.DataCad_Mnt) Then
-                Me.SetColumnNull(ColumnNames.DataCad_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCad_Mnt) Then
                 objManutencaoInfo.DataCad_Mnt = Me.DataCad_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.Status_Mnt) Then
-                Me.SetColumnNull(ColumnNames.Status_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Status_Mnt) Then
                 objManutencaoInfo.Status_Mnt = Me.Status_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.Obs_Mnt) Then
-                Me.SetColumnNull(ColumnNames.Obs_Mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obs_Mnt) Then
                 objManutencaoInfo.Obs_Mnt = Me.Obs_Mnt
             End If
 
-            If Me.IsColumnNull(ColumnNames.Tipo_mnt) Then
-                Me.SetColumnNull(ColumnNames.Tipo_mnt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_mnt) Then
                 objManutencaoInfo.Tipo_mnt = Me.Tipo_mnt
             End If
         End If

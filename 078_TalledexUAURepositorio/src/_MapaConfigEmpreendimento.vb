@@ -1515,49 +1515,33 @@ Private _joins As JoinsProxy
             GetInfoData.RegistroIncorporacao_mce = Me.RegistroIncorporacao_mce
 
             ' For a NULL column, the info property is not assigned and keeps its default.
-            ' SetColumnNull writes NULL to this entity's own column, which IsColumnNull has
-            ' just reported as NULL.
-            If MyBase.IsColumnNull("AverbacaoRegistro_mce") Then
-                MyBase.SetColumnNull("AverbacaoRegistro_mce")
-            Else
+            If Not MyBase.IsColumnNull("AverbacaoRegistro_mce") Then
                 GetInfoData.AverbacaoRegistro_mce = Me.AverbacaoRegistro_mce
             End If
 
-            If MyBase.IsColumnNull("DataRegistro_mce") Then
-                MyBase.SetColumnNull("DataRegistro_mce")
-            Else
+            If Not MyBase.IsColumnNull("DataRegistro_mce") Then
                 GetInfoData.DataRegistro_mce = Me.DataRegistro_mce
             End If
 
-            If MyBase.IsColumnNull("UrlLocalizacao_mce") Then
-                MyBase.SetColumnNull("UrlLocalizacao_mce")
-            Else
+            If Not MyBase.IsColumnNull("UrlLocalizacao_mce") Then
                 GetInfoData.UrlLocalizacao_mce = Me.UrlLocalizacao_mce
             End If
 
-            If MyBase.IsColumnNull("UrlSiteEmpreendimento_mce") Then
-                MyBase.SetColumnNull("UrlSiteEmpreendimento_mce")
-            Else
+            If Not MyBase.IsColumnNull("UrlSiteEmpreendimento_mce") Then
                 GetInfoData.UrlSiteEmpreendimento_mce = Me.UrlSiteEmpreendimento_mce
             End If
 
-            If MyBase.IsColumnNull("DescEmpreendimento_mce") Then
-                MyBase.SetColumnNull("DescEmpreendimento_mce")
-            Else
+            If Not MyBase.IsColumnNull("DescEmpreendimento_mce") Then
                 GetInfoData.DescEmpreendimento_mce = Me.DescEmpreendimento_mce
             End If
 
             GetInfoData.PatrimonioAfetacao_mce = Me.PatrimonioAfetacao_mce
 
-            If MyBase.IsColumnNull("Averbacao_mce") Then
-                MyBase.SetColumnNull("Averbacao_mce")
-            Else
+            If Not MyBase.IsColumnNull("Averbacao_mce") Then
                 GetInfoData.Averbacao_mce = Me.Averbacao_mce
             End If
 
-            If MyBase.IsColumnNull("DataConstPatAfetacao_mce") Then
-                MyBase.SetColumnNull("DataConstPatAfetacao_mce")
-            Else
+            If Not MyBase.IsColumnNull("DataConstPatAfetacao_mce") Then
                 GetInfoData.DataConstPatAfetacao_mce = Me.DataConstPatAfetacao_mce
             End If
 
@@ -1566,18 +1550,14 @@ Private _joins As JoinsProxy
             GetInfoData.Username_mce = Me.Username_mce
             GetInfoData.Password_mce = Me.Password_mce
 
-            If MyBase.IsColumnNull("DomicilioDifJustificativa_mce") Then
-                MyBase.SetColumnNull("DomicilioDifJustificativa_mce")
-            Else
+            If Not MyBase.IsColumnNull("DomicilioDifJustificativa_mce") Then
                 GetInfoData.DomicilioDifJustificativa_mce = Me.DomicilioDifJustificativa_mce
             End If
 
             GetInfoData.Ambiente_mce = Me.Ambiente_mce
             GetInfoData.TotalQuadraTorre_mce = Me.TotalQuadraTorre_mce
 
-            If MyBase.IsColumnNull("CodigoCedente_mce") Then
-                MyBase.SetColumnNull("CodigoCedente_mce")
-            Else
+            If Not MyBase.IsColumnNull("CodigoCedente_mce") Then
                 GetInfoData.CodigoCedente_mce = Me.CodigoCedente_mce
             End If
 

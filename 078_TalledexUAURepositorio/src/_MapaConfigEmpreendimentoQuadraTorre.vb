@@ -2070,27 +2070,19 @@ Public MustInherit Class _MapaConfigEmpreendimentoQuadraTorre
 			objMapaConfigEmpreendimentoQuadraTorreInfo.DtHabitesePrevistaPrazo_mceqt = Me.DtHabitesePrevistaPrazo_mceqt
 			' Columns that hold NULL are not assigned on the info, so those members keep the
 			' info's initial values.
-			If Me.IsColumnNull("DtHabiteseReal_mceqt") Then
-				MyBase.SetColumnNull("DtHabiteseReal_mceqt")
-			Else
+			If Not Me.IsColumnNull("DtHabiteseReal_mceqt") Then
 				objMapaConfigEmpreendimentoQuadraTorreInfo.DtHabiteseReal_mceqt = Me.DtHabiteseReal_mceqt
 			End If
-			If Me.IsColumnNull("DtLancamento_mceqt") Then
-				MyBase.SetColumnNull("DtLancamento_mceqt")
-			Else
+			If Not Me.IsColumnNull("DtLancamento_mceqt") Then
 				objMapaConfigEmpreendimentoQuadraTorreInfo.DtLancamento_mceqt = Me.DtLancamento_mceqt
 			End If
 			objMapaConfigEmpreendimentoQuadraTorreInfo.PercentEvolucaoObra_mceqt = Me.PercentEvolucaoObra_mceqt
 			objMapaConfigEmpreendimentoQuadraTorreInfo.TotalUnidades_mceqt = Me.TotalUnidades_mceqt
-			If Me.IsColumnNull("TotalPavimentos_mceqt") Then
-				MyBase.SetColumnNull("TotalPavimentos_mceqt")
-			Else
+			If Not Me.IsColumnNull("TotalPavimentos_mceqt") Then
 				objMapaConfigEmpreendimentoQuadraTorreInfo.TotalPavimentos_mceqt = Me.TotalPavimentos_mceqt
 			End If
 			objMapaConfigEmpreendimentoQuadraTorreInfo.DataBaseEvolucaoObra_mceqt = Me.DataBaseEvolucaoObra_mceqt
-			If Me.IsColumnNull("DetalharEvolucaoObra_mceqt") Then
-				MyBase.SetColumnNull("DetalharEvolucaoObra_mceqt")
-			Else
+			If Not Me.IsColumnNull("DetalharEvolucaoObra_mceqt") Then
 				objMapaConfigEmpreendimentoQuadraTorreInfo.DetalharEvolucaoObra_mceqt = Me.DetalharEvolucaoObra_mceqt
 			End If
 		End If

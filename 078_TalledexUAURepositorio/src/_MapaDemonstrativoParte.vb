@@ -1021,15 +1021,11 @@ Public MustInherit Class _MapaDemonstrativoParte
             objMapaDemonstrativoParteInfo.NumMppr_mdemp = Me.NumMppr_mdemp
 
             ' For a null column the matching info field is not assigned.
-            If IsColumnNull("CapLancContabil_mdemp") Then
-                Me.SetColumnNull("CapLancContabil_mdemp")
-            Else
+            If Not IsColumnNull("CapLancContabil_mdemp") Then
                 objMapaDemonstrativoParteInfo.CapLancContabil_mdemp = Me.CapLancContabil_mdemp
             End If
 
-            If IsColumnNull("CapEstornoCusto_mdemp") Then
-                Me.SetColumnNull("CapEstornoCusto_mdemp")
-            Else
+            If Not IsColumnNull("CapEstornoCusto_mdemp") Then
                 objMapaDemonstrativoParteInfo.CapEstornoCusto_mdemp = Me.CapEstornoCusto_mdemp
             End If
 
@@ -1042,9 +1038,7 @@ Public MustInherit Class _MapaDemonstrativoParte
 
             objMapaDemonstrativoParteInfo.GerarOrcamento_mdemp = Me.GerarOrcamento_mdemp
 
-            If IsColumnNull("DescrOrcamento_mdemp") Then
-                Me.SetColumnNull("DescrOrcamento_mdemp")
-            Else
+            If Not IsColumnNull("DescrOrcamento_mdemp") Then
                 objMapaDemonstrativoParteInfo.DescrOrcamento_mdemp = Me.DescrOrcamento_mdemp
             End If
 

@@ -1892,9 +1892,7 @@ Public MustInherit Class _MapaOrcamento
             objInfo.Permuta_mpoc = Me.Permuta_mpoc
             ' A NULL CapPermuta_mpoc leaves the info object's field unset rather than reading
             ' it through the typed property.
-            If (Me.IsColumnNull("CapPermuta_mpoc")) Then
-                Me.SetColumnNull("CapPermuta_mpoc")
-            Else
+            If Not Me.IsColumnNull("CapPermuta_mpoc") Then
                 objInfo.CapPermuta_mpoc = Me.CapPermuta_mpoc
             End If
             objInfo.Origem_mpoc = Me.Origem_mpoc

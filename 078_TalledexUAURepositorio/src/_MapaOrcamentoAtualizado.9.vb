@@ -50,19 +50,14 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
             info.AvpAteHabite_moa = AvpAteHabite_moa
 
             ' When the column is null, the info property is not assigned and keeps the value
-            ' MapaOrcamentoAtualizadoInfo gives it on creation. The null branch acts on the view's
-            ' column, not on the info.
-            If IsColumnNull("AvpTipoDesc_moa") Then
-                SetColumnNull("AvpTipoDesc_moa")
-            Else
+            ' MapaOrcamentoAtualizadoInfo gives it on creation.
+            If Not IsColumnNull("AvpTipoDesc_moa") Then
                 info.AvpTipoDesc_moa = AvpTipoDesc_moa
             End If
 
             ' Same rule as AvpTipoDesc_moa: a null rate leaves the info field unassigned rather
             ' than copying a value.
-            If IsColumnNull("ValAvpTaxaDesc_moa") Then
-                SetColumnNull("ValAvpTaxaDesc_moa")
-            Else
+            If Not IsColumnNull("ValAvpTaxaDesc_moa") Then
                 info.ValAvpTaxaDesc_moa = ValAvpTaxaDesc_moa
             End If
 
@@ -99,9 +94,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
             ' This is the long-term counterpart of ValTotClienteResolucao_moa above. Only the
             ' long-term column is treated as nullable, so the two fields can differ in whether
             ' they were set.
-            If IsColumnNull("ValTotClienteResolucaoLongo_moa") Then
-                SetColumnNull("ValTotClienteResolucaoLongo_moa")
-            Else
+            If Not IsColumnNull("ValTotClienteResolucaoLongo_moa") Then
                 info.ValTotClienteResolucaoLongo_moa = ValTotClienteResolucaoLongo_moa
             End If
 
@@ -137,9 +130,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
             info.Status_moa = Status_moa
             ' This is the last nullable column. A null here leaves ConsiderarCurvaDeObra_moa at
             ' its creation value in the info, the same as the three earlier cases.
-            If IsColumnNull("ConsiderarCurvaDeObra_moa") Then
-                SetColumnNull("ConsiderarCurvaDeObra_moa")
-            Else
+            If Not IsColumnNull("ConsiderarCurvaDeObra_moa") Then
                 info.ConsiderarCurvaDeObra_moa = ConsiderarCurvaDeObra_moa
             End If
             ' The remaining columns hold opening, accumulated and short-term, long-term and

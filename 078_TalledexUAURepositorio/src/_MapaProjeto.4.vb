@@ -79,17 +79,12 @@ Partial Public MustInherit Class _MapaProjeto
 			objMapaProjetoInfo.DataCad_mpprj = Me.DataCad_mpprj 
 			objMapaProjetoInfo.UsrCad_mpprj = Me.UsrCad_mpprj 
 			' Nullable columns are copied only when they hold a value. When the column is null,
-			' the field on the transfer object keeps its default, and only this entity's row is
-			' written to by SetColumnNull.
-			If Me.IsColumnNull("Anexos_mpprj") Then
-				Me.SetColumnNull("Anexos_mpprj")
-			Else
+			' the field on the transfer object keeps its default.
+			If Not Me.IsColumnNull("Anexos_mpprj") Then
 				objMapaProjetoInfo.Anexos_mpprj = Me.Anexos_mpprj 
 			End If
 			objMapaProjetoInfo.CorrigirCustoOrcado_mpprj = Me.CorrigirCustoOrcado_mpprj 
-			If Me.IsColumnNull("CodIdx_mpprj") Then
-				Me.SetColumnNull("CodIdx_mpprj")
-			Else
+			If Not Me.IsColumnNull("CodIdx_mpprj") Then
 				objMapaProjetoInfo.CodIdx_mpprj = Me.CodIdx_mpprj 
 			End If
 			objMapaProjetoInfo.RetroagirIdx_mpprj = Me.RetroagirIdx_mpprj 
@@ -102,9 +97,7 @@ Partial Public MustInherit Class _MapaProjeto
 			objMapaProjetoInfo.PorcAliqCOFINS_mpprj = Me.PorcAliqCOFINS_mpprj 
 			objMapaProjetoInfo.ValLimiteAdicIRPJ_mpprj = Me.ValLimiteAdicIRPJ_mpprj 
 			objMapaProjetoInfo.PorcAliqAdicIRPJ_mpprj = Me.PorcAliqAdicIRPJ_mpprj 
-			If Me.IsColumnNull("ObraFiscal_mpprj") Then
-				Me.SetColumnNull("ObraFiscal_mpprj")
-			Else
+			If Not Me.IsColumnNull("ObraFiscal_mpprj") Then
 				objMapaProjetoInfo.ObraFiscal_mpprj = Me.ObraFiscal_mpprj 
 			End If
 			objMapaProjetoInfo.CalculoAVPpeloPOC_mpprj = Me.CalculoAVPpeloPOC_mpprj 
@@ -117,41 +110,29 @@ Partial Public MustInherit Class _MapaProjeto
 			objMapaProjetoInfo.ConsiderarCapDescAcres_mpprj = Me.ConsiderarCapDescAcres_mpprj 
 			objMapaProjetoInfo.ConsiderarPermutaBaseImposto_mpprj = Me.ConsiderarPermutaBaseImposto_mpprj 
 			objMapaProjetoInfo.UtilizarConfigRETVenda_mpprj = Me.UtilizarConfigRETVenda_mpprj 
-			If Me.IsColumnNull("NumRet_mpprj") Then
-				Me.SetColumnNull("NumRet_mpprj")
-			Else
+			If Not Me.IsColumnNull("NumRet_mpprj") Then
 				objMapaProjetoInfo.NumRet_mpprj = Me.NumRet_mpprj 
 			End If
 			objMapaProjetoInfo.NaoConsiderarUnidadeFracaoIdealZerada_mpprj = Me.NaoConsiderarUnidadeFracaoIdealZerada_mpprj 
-			If Me.IsColumnNull("AvpAteHabite_mpprj") Then
-				Me.SetColumnNull("AvpAteHabite_mpprj")
-			Else
+			If Not Me.IsColumnNull("AvpAteHabite_mpprj") Then
 				objMapaProjetoInfo.AvpAteHabite_mpprj = Me.AvpAteHabite_mpprj 
 			End If
-			If Me.IsColumnNull("AvpTipoDesc_mpprj") Then
-				Me.SetColumnNull("AvpTipoDesc_mpprj")
-			Else
+			If Not Me.IsColumnNull("AvpTipoDesc_mpprj") Then
 				objMapaProjetoInfo.AvpTipoDesc_mpprj = Me.AvpTipoDesc_mpprj 
 			End If
-			If Me.IsColumnNull("ValAvpTaxaDesc_mpprj") Then
-				Me.SetColumnNull("ValAvpTaxaDesc_mpprj")
-			Else
+			If Not Me.IsColumnNull("ValAvpTaxaDesc_mpprj") Then
 				objMapaProjetoInfo.ValAvpTaxaDesc_mpprj = Me.ValAvpTaxaDesc_mpprj 
 			End If
 			objMapaProjetoInfo.ConsiderarConfigReceitaApuracao_mpprj = Me.ConsiderarConfigReceitaApuracao_mpprj 
 			objMapaProjetoInfo.TipoReconhecimentoReceita_mpprj = Me.TipoReconhecimentoReceita_mpprj 
 			objMapaProjetoInfo.TipoRegraCurtoLongoPrazo_mpprj = Me.TipoRegraCurtoLongoPrazo_mpprj 
 			objMapaProjetoInfo.UsaObraFiscalProcessoPgto_mpprj = Me.UsaObraFiscalProcessoPgto_mpprj 
-			If Me.IsColumnNull("ManterVendaDistratada_mpprj") Then
-				Me.SetColumnNull("ManterVendaDistratada_mpprj")
-			Else
+			If Not Me.IsColumnNull("ManterVendaDistratada_mpprj") Then
 				objMapaProjetoInfo.ManterVendaDistratada_mpprj = Me.ManterVendaDistratada_mpprj 
 			End If
 			objMapaProjetoInfo.ConsiderarCurvaDeObra_mpprj = Me.ConsiderarCurvaDeObra_mpprj 
 			objMapaProjetoInfo.AjustarOrcamentoPOC_mpprj = Me.AjustarOrcamentoPOC_mpprj 
-			If Me.IsColumnNull("DescrAjusteOrcamentoPOC_mpprj") Then
-				Me.SetColumnNull("DescrAjusteOrcamentoPOC_mpprj")
-			Else
+			If Not Me.IsColumnNull("DescrAjusteOrcamentoPOC_mpprj") Then
 				objMapaProjetoInfo.DescrAjusteOrcamentoPOC_mpprj = Me.DescrAjusteOrcamentoPOC_mpprj 
 			End If
 			objMapaProjetoInfo.ValLimiteMajoracao_mpprj = Me.ValLimiteMajoracao_mpprj 

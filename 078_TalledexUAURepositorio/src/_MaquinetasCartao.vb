@@ -1626,9 +1626,7 @@ Public MustInherit Class _MaquinetasCartao
         objMaquinetasCartaoInfo.CodMaqAdq_mac = CodMaqAdq_mac
                 
         ' A null Valor_mac is left unset on the returned info rather than read as a number.
-        If MyBase.IsColumnNull(ColumnNames.Valor_mac) Then  
-            MyBase.SetColumnNull(ColumnNames.Valor_mac)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Valor_mac) Then
             objMaquinetasCartaoInfo.Valor_mac = Valor_mac
         End If
 		

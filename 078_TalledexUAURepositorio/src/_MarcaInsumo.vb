@@ -1120,19 +1120,13 @@ Public MustInherit Class _MarcaInsumo
         If Not MyBase.DefaultView.EOF AndAlso Not MyBase.DefaultView.BOF Then
             objInfo.Codigo_Mar = Me.Codigo_Mar
             objInfo.Descricao_Mar = Me.Descricao_Mar
-            If MyBase.IsColumnNull(ColumnNames.UsrAlt_Mar) Then
-                MyBase.SetColumnNull(ColumnNames.UsrAlt_Mar)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_Mar) Then
                 objInfo.UsrAlt_Mar = Me.UsrAlt_Mar
             End If
-            If MyBase.IsColumnNull(ColumnNames.DataAlt_Mar) Then
-                MyBase.SetColumnNull(ColumnNames.DataAlt_Mar)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataAlt_Mar) Then
                 objInfo.DataAlt_Mar = Me.DataAlt_Mar
             End If
-            If MyBase.IsColumnNull(ColumnNames.Anexos_Mar) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_Mar)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_Mar) Then
                 objInfo.Anexos_Mar = Me.Anexos_Mar
             End If
         End If

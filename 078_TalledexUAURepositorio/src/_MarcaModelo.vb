@@ -429,9 +429,7 @@ Public MustInherit Class _MarcaModelo
 		If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 			objMarcaModeloInfo.Codigo_marc = Me.Codigo_marc
 			objMarcaModeloInfo.Desc_marc = Me.Desc_marc
-			If Me.IsColumnNull("Anexos_marc") Then
-				Me.SetColumnNull("Anexos_marc")
-			Else
+			If Not Me.IsColumnNull("Anexos_marc") Then
 			objMarcaModeloInfo.Anexos_marc = Me.Anexos_marc
 			End If
 		End If

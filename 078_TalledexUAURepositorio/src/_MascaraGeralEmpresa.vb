@@ -1340,15 +1340,11 @@ Public MustInherit Class _MascaraGeralEmpresa
 			objMascaraGeralEmpresaInfo.Empresa_mge = Me.Empresa_mge
 			objMascaraGeralEmpresaInfo.Ano_mge = Me.Ano_mge
 			objMascaraGeralEmpresaInfo.NumMsc_mge = Me.NumMsc_mge
-			If Me.IsColumnNull("UsrCad_mge") Then
-				Me.SetColumnNull("UsrCad_mge")
-			Else
+			If Not Me.IsColumnNull("UsrCad_mge") Then
 				objMascaraGeralEmpresaInfo.UsrCad_mge = Me.UsrCad_mge
 			End If
 			objMascaraGeralEmpresaInfo.DataCad_mge = Me.DataCad_mge
-			If Me.IsColumnNull("Anexos_mge") Then
-				Me.SetColumnNull("Anexos_mge")
-			Else
+			If Not Me.IsColumnNull("Anexos_mge") Then
 				objMascaraGeralEmpresaInfo.Anexos_mge = Me.Anexos_mge
 			End If
 		End If

@@ -1910,11 +1910,8 @@ Public MustInherit Class _MascaraPlcEmp
 			objInfo.UsrCad_msc = UsrCad_msc
 			objInfo.DataCad_msc = DataCad_msc
 			' For a null column, the Info's TipoReferencial_msc keeps its default value
-			' because nothing is copied to it. The call on the next line acts on this entity's
-			' own row, not on the Info.
-			If Me.IsColumnNull("TipoReferencial_msc") Then
-				Me.SetColumnNull("TipoReferencial_msc")
-			Else
+			' because nothing is copied to it.
+			If Not Me.IsColumnNull("TipoReferencial_msc") Then
 				objInfo.TipoReferencial_msc = TipoReferencial_msc
 			End If
 
@@ -1922,9 +1919,7 @@ Public MustInherit Class _MascaraPlcEmp
 			objInfo.MostrarContaReduzida_msc = MostrarContaReduzida_msc
 			' The same rule applies as for TipoReferencial_msc: a null NivelContaSPED_msc is
 			' not copied, and the Info keeps its default.
-			If Me.IsColumnNull("NivelContaSPED_msc") Then
-				Me.SetColumnNull("NivelContaSPED_msc")
-			Else
+			If Not Me.IsColumnNull("NivelContaSPED_msc") Then
 				objInfo.NivelContaSPED_msc = NivelContaSPED_msc
 			End If
 

@@ -3032,103 +3032,70 @@ Public MustInherit Class _Medicoes
 		objMedicoesInfo.Empresa_med = Me.Empresa_med
 		objMedicoesInfo.Contrato_med = Me.Contrato_med
 		objMedicoesInfo.Cod_med = Me.Cod_med
-		' For a NULL column, the info property is left unassigned. The SetColumnNull call
-		' targets this entity's own column, not the info object.
-		If Me.IsColumnNull("Acres_med") = True Then
-			Me.SetColumnNull("Acres_med")
-		Else
+		' For a NULL column, the info property is left unassigned.
+		If Not Me.IsColumnNull("Acres_med") Then
 			objMedicoesInfo.Acres_med = Me.Acres_med
 		End If
 
-		If Me.IsColumnNull("Desc_med") = True Then
-			Me.SetColumnNull("Desc_med")
-		Else
+		If Not Me.IsColumnNull("Desc_med") Then
 			objMedicoesInfo.Desc_med = Me.Desc_med
 		End If
 
-		If Me.IsColumnNull("Valor_med") = True Then
-			Me.SetColumnNull("Valor_med")
-		Else
+		If Not Me.IsColumnNull("Valor_med") Then
 			objMedicoesInfo.Valor_med = Me.Valor_med
 		End If
 
-		If Me.IsColumnNull("DtCriacao_med") = True Then
-			Me.SetColumnNull("DtCriacao_med")
-		Else
+		If Not Me.IsColumnNull("DtCriacao_med") Then
 			objMedicoesInfo.DtCriacao_med = Me.DtCriacao_med
 		End If
 
-		If Me.IsColumnNull("Quem_med") = True Then
-			Me.SetColumnNull("Quem_med")
-		Else
+		If Not Me.IsColumnNull("Quem_med") Then
 			objMedicoesInfo.Quem_med = Me.Quem_med
 		End If
 
-		If Me.IsColumnNull("Obs_med") = True Then
-			Me.SetColumnNull("Obs_med")
-		Else
+		If Not Me.IsColumnNull("Obs_med") Then
 			objMedicoesInfo.Obs_med = Me.Obs_med
 		End If
 
-		If Me.IsColumnNull("Status_med") = True Then
-			Me.SetColumnNull("Status_med")
-		Else
+		If Not Me.IsColumnNull("Status_med") Then
 			objMedicoesInfo.Status_med = Me.Status_med
 		End If
 
-		If Me.IsColumnNull("UsrAprov_med") = True Then
-			Me.SetColumnNull("UsrAprov_med")
-		Else
+		If Not Me.IsColumnNull("UsrAprov_med") Then
 			objMedicoesInfo.UsrAprov_med = Me.UsrAprov_med
 		End If
 
-		If Me.IsColumnNull("DataAprov_med") = True Then
-			Me.SetColumnNull("DataAprov_med")
-		Else
+		If Not Me.IsColumnNull("DataAprov_med") Then
 			objMedicoesInfo.DataAprov_med = Me.DataAprov_med
 		End If
 
 		objMedicoesInfo.Ultima_med = Me.Ultima_med
-		If Me.IsColumnNull("Anexos_med") = True Then
-			Me.SetColumnNull("Anexos_med")
-		Else
+		If Not Me.IsColumnNull("Anexos_med") Then
 			objMedicoesInfo.Anexos_med = Me.Anexos_med
 		End If
 
-		If Me.IsColumnNull("ValorExcedente_med") = True Then
-			Me.SetColumnNull("ValorExcedente_med")
-		Else
+		If Not Me.IsColumnNull("ValorExcedente_med") Then
 			objMedicoesInfo.ValorExcedente_med = Me.ValorExcedente_med
 		End If
 
-		If Me.IsColumnNull("DescVinc_med") = True Then
-			Me.SetColumnNull("DescVinc_med")
-		Else
+		If Not Me.IsColumnNull("DescVinc_med") Then
 			objMedicoesInfo.DescVinc_med = Me.DescVinc_med
 		End If
 
-		If Me.IsColumnNull("DataReajuste_med") = True Then
-			Me.SetColumnNull("DataReajuste_med")
-		Else
+		If Not Me.IsColumnNull("DataReajuste_med") Then
 			objMedicoesInfo.DataReajuste_med = Me.DataReajuste_med
 		End If
 
 		objMedicoesInfo.CalcAprov_med = Me.CalcAprov_med
-		If Me.IsColumnNull("CodPes_med") = True Then
-			Me.SetColumnNull("CodPes_med")
-		Else
+		If Not Me.IsColumnNull("CodPes_med") Then
 			objMedicoesInfo.CodPes_med = Me.CodPes_med
 		End If
 
-		If Me.IsColumnNull("NumCid_med") = True Then
-			Me.SetColumnNull("NumCid_med")
-		Else
+		If Not Me.IsColumnNull("NumCid_med") Then
 			objMedicoesInfo.NumCid_med = Me.NumCid_med
 		End If
 
-		If Me.IsColumnNull("CodServicoNFSe_med") = True Then
-			Me.SetColumnNull("CodServicoNFSe_med")
-		Else
+		If Not Me.IsColumnNull("CodServicoNFSe_med") Then
 			objMedicoesInfo.CodServicoNFSe_med = Me.CodServicoNFSe_med
 		End If
 

@@ -864,15 +864,11 @@ Public MustInherit Class _MensBoleto
             objMensBoletoInfo.Banco_mbl = Me.Banco_mbl
 
             ' A null column leaves the matching info property unset.
-            If MyBase.IsColumnNull("Mensagem_mbl") Then
-                MyBase.SetColumnNull("Mensagem_mbl")
-            Else
+            If Not MyBase.IsColumnNull("Mensagem_mbl") Then
                 objMensBoletoInfo.Mensagem_mbl = Me.Mensagem_mbl
             End If
 
-            If MyBase.IsColumnNull("ComPerson_mbl") Then
-                MyBase.SetColumnNull("ComPerson_mbl")
-            Else
+            If Not MyBase.IsColumnNull("ComPerson_mbl") Then
                 objMensBoletoInfo.ComPerson_mbl = Me.ComPerson_mbl
             End If
             objMensBoletoInfo.NumMens_mbl = Me.NumMens_mbl

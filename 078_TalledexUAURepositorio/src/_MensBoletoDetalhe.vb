@@ -1590,9 +1590,7 @@ Public MustInherit Class _MensBoletoDetalhe
 			obj.NumMensMbl_mbd = Me.NumMensMbl_mbd
 			obj.Num_mbd = Me.Num_mbd
 			obj.Mensagem_mbd = Me.Mensagem_mbd
-			If MyBase.IsColumnNull("CampoValor_mbd") Then
-				MyBase.SetColumnNull("CampoValor_mbd")
-			Else
+			If Not MyBase.IsColumnNull("CampoValor_mbd") Then
 				obj.CampoValor_mbd = Me.CampoValor_mbd
 			End If
 		End If

@@ -1113,8 +1113,6 @@ Public MustInherit Class _ModVenCap
             ' A null Cap_mvc is left unset on the info object rather than copied.
             If Not Me.IsColumnNull("Cap_mvc") Then
                 informacao.Cap_mvc = Me.Cap_mvc
-            Else
-                Me.SetColumnNull("Cap_mvc")
             End If
         End If
         Return informacao

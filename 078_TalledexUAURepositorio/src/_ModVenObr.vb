@@ -1493,9 +1493,7 @@ Public MustInherit Class _ModVenObr
             objModVenObrInfo.DataCad_MvObr = Me.DataCad_MvObr
             ' When the observation is null the info's observation is not assigned and keeps
             ' its default.
-            If Me.IsColumnNull(ColumnNames.Obs_MvObr) Then
-                Me.SetColumnNull(ColumnNames.Obs_MvObr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obs_MvObr) Then
                 objModVenObrInfo.Obs_MvObr = Me.Obs_MvObr
             End If
             objModVenObrInfo.Tipo_MvObr = Me.Tipo_MvObr

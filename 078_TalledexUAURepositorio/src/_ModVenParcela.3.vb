@@ -472,34 +472,24 @@ Partial Public MustInherit Class _ModVenParcela
       objModVenParcelaInfo.DtJurosComJuros_MvPar = DtJurosComJuros_MvPar
       ' When a nullable column is null, the matching field on the returned object is not
       ' assigned.
-      If IsColumnNull("DataIniParc_MvPar") Then
-        SetColumnNull("DataIniParc_MvPar")
-      Else
+      If Not IsColumnNull("DataIniParc_MvPar") Then
         objModVenParcelaInfo.DataIniParc_MvPar = DataIniParc_MvPar
       End If
       objModVenParcelaInfo.BuscaDtContrParc_MvPar = BuscaDtContrParc_MvPar
-      If IsColumnNull("DataIniReaj_MvPar") Then
-        SetColumnNull("DataIniReaj_MvPar")
-      Else
+      If Not IsColumnNull("DataIniReaj_MvPar") Then
         objModVenParcelaInfo.DataIniReaj_MvPar = DataIniReaj_MvPar
       End If
       objModVenParcelaInfo.BuscaDtContrReaj_MvPar = BuscaDtContrReaj_MvPar
       objModVenParcelaInfo.TipoValor_MvPar = TipoValor_MvPar
       objModVenParcelaInfo.QtdeParcelaCalculado_MvPar = QtdeParcelaCalculado_MvPar
-      If IsColumnNull("DataIniJuros_MvPar") Then
-        SetColumnNull("DataIniJuros_MvPar")
-      Else
+      If Not IsColumnNull("DataIniJuros_MvPar") Then
         objModVenParcelaInfo.DataIniJuros_MvPar = DataIniJuros_MvPar
       End If
       objModVenParcelaInfo.BuscaDtContrJuros_MvPar = BuscaDtContrJuros_MvPar
-      If IsColumnNull("PorcSegJuros_MvPar") Then
-        SetColumnNull("PorcSegJuros_MvPar")
-      Else
+      If Not IsColumnNull("PorcSegJuros_MvPar") Then
         objModVenParcelaInfo.PorcSegJuros_MvPar = PorcSegJuros_MvPar
       End If
-      If IsColumnNull("DataSegJuros_MvPar") Then
-        SetColumnNull("DataSegJuros_MvPar")
-      Else
+      If Not IsColumnNull("DataSegJuros_MvPar") Then
         objModVenParcelaInfo.DataSegJuros_MvPar = DataSegJuros_MvPar
       End If
       objModVenParcelaInfo.CarenciaAtraso_mvpar = CarenciaAtraso_mvpar
@@ -511,14 +501,10 @@ Partial Public MustInherit Class _ModVenParcela
       objModVenParcelaInfo.CobrarJurosProRataPrimeiroMes_MvPar = CobrarJurosProRataPrimeiroMes_MvPar
       objModVenParcelaInfo.Competencia_MvPar = Competencia_MvPar
       objModVenParcelaInfo.TipoParcContrato_MvPar = TipoParcContrato_MvPar
-      If IsColumnNull("NumCtp_MvPar") Then
-        SetColumnNull("NumCtp_MvPar")
-      Else
+      If Not IsColumnNull("NumCtp_MvPar") Then
         objModVenParcelaInfo.NumCtp_MvPar = NumCtp_MvPar
       End If
-      If IsColumnNull("OrigemCusta_MvPar") Then
-        SetColumnNull("OrigemCusta_MvPar")
-      Else
+      If Not IsColumnNull("OrigemCusta_MvPar") Then
         objModVenParcelaInfo.OrigemCusta_MvPar = OrigemCusta_MvPar
       End If
       objModVenParcelaInfo.CobrarMulta_MvPar = CobrarMulta_MvPar

@@ -543,9 +543,7 @@ Public MustInherit Class _ModVenPlanoIdx
 				objModVenPlanoIdxInfo.BuscaDtContr_MvIdx = BuscaDtContr_MvIdx
 				' When the start date is null, it is not copied, and the returned object keeps its
 				' own default for that field.
-				If Me.IsColumnNull("DataIni_MvIdx") Then
-					Me.SetColumnNull("DataIni_MvIdx")
-				Else
+				If Not Me.IsColumnNull("DataIni_MvIdx") Then
 					objModVenPlanoIdxInfo.DataIni_MvIdx = DataIni_MvIdx
 				End If
 				objModVenPlanoIdxInfo.QtdDifMesesDtContr_MvIdx = QtdDifMesesDtContr_MvIdx

@@ -327,15 +327,11 @@ Partial Public MustInherit Class _ModeloVenda
             ' When the row holds null, nothing is copied into the transfer object for this
             ' column, and the row column stays null. The same holds for each optional column
             ' below.
-            If IsColumnNull("CapProvisaoCurto_Mven") Then
-                Me.SetColumnNull("CapProvisaoCurto_Mven")
-            Else
+            If Not IsColumnNull("CapProvisaoCurto_Mven") Then
                 objModeloVendaInfo.CapProvisaoCurto_Mven = Me.CapProvisaoCurto_Mven
             End If
 
-            If IsColumnNull("CapProvisaoLongo_Mven") Then
-                Me.SetColumnNull("CapProvisaoLongo_Mven")
-            Else
+            If Not IsColumnNull("CapProvisaoLongo_Mven") Then
                 objModeloVendaInfo.CapProvisaoLongo_Mven = Me.CapProvisaoLongo_Mven
             End If
 
@@ -345,9 +341,7 @@ Partial Public MustInherit Class _ModeloVenda
             objModeloVendaInfo.MultaFracionada_Mven = Me.MultaFracionada_Mven
             objModeloVendaInfo.AntecipaJurosLinear_mven = Me.AntecipaJurosLinear_mven
 
-            If IsColumnNull("PeriodoMesReajuste_Mven") Then
-                Me.SetColumnNull("PeriodoMesReajuste_Mven")
-            Else
+            If Not IsColumnNull("PeriodoMesReajuste_Mven") Then
                 objModeloVendaInfo.PeriodoMesReajuste_Mven = Me.PeriodoMesReajuste_Mven
             End If
 
@@ -356,15 +350,11 @@ Partial Public MustInherit Class _ModeloVenda
             objModeloVendaInfo.CorrecaoCrescente_Mven = Me.CorrecaoCrescente_Mven
             objModeloVendaInfo.CorrecaoAtrasoPerson_mven = Me.CorrecaoAtrasoPerson_mven
 
-            If IsColumnNull("DiaRepasse_Mven") Then
-                Me.SetColumnNull("DiaRepasse_Mven")
-            Else
+            If Not IsColumnNull("DiaRepasse_Mven") Then
                 objModeloVendaInfo.DiaRepasse_Mven = Me.DiaRepasse_Mven
             End If
 
-            If IsColumnNull("Anexos_mven") Then
-                Me.SetColumnNull("Anexos_mven")
-            Else
+            If Not IsColumnNull("Anexos_mven") Then
                 objModeloVendaInfo.Anexos_mven = Me.Anexos_mven
             End If
 
@@ -373,80 +363,56 @@ Partial Public MustInherit Class _ModeloVenda
             objModeloVendaInfo.PeriodoMesJuros_Mven = Me.PeriodoMesJuros_Mven
             objModeloVendaInfo.BuscaDtContrDataBaseResiduo_mven = Me.BuscaDtContrDataBaseResiduo_mven
 
-            If IsColumnNull("DataBaseResiduo_mven") Then
-                Me.SetColumnNull("DataBaseResiduo_mven")
-            Else
+            If Not IsColumnNull("DataBaseResiduo_mven") Then
                 objModeloVendaInfo.DataBaseResiduo_mven = Me.DataBaseResiduo_mven
             End If
 
             objModeloVendaInfo.QtdDifMesesDataBaseResiduo_mven = Me.QtdDifMesesDataBaseResiduo_mven
             objModeloVendaInfo.AnteciparCorrecaoProxPer_Mven = Me.AnteciparCorrecaoProxPer_Mven
 
-            If IsColumnNull("HistLancVenda_mven") Then
-                Me.SetColumnNull("HistLancVenda_mven")
-            Else
+            If Not IsColumnNull("HistLancVenda_mven") Then
                 objModeloVendaInfo.HistLancVenda_mven = Me.HistLancVenda_mven
             End If
 
-            If IsColumnNull("HistLancRecebidas_mven") Then
-                Me.SetColumnNull("HistLancRecebidas_mven")
-            Else
+            If Not IsColumnNull("HistLancRecebidas_mven") Then
                 objModeloVendaInfo.HistLancRecebidas_mven = Me.HistLancRecebidas_mven
             End If
 
-            If IsColumnNull("HistLancProvJurosCorre_mven") Then
-                Me.SetColumnNull("HistLancProvJurosCorre_mven")
-            Else
+            If Not IsColumnNull("HistLancProvJurosCorre_mven") Then
                 objModeloVendaInfo.HistLancProvJurosCorre_mven = Me.HistLancProvJurosCorre_mven
             End If
 
-            If IsColumnNull("HistLancImposto_mven") Then
-                Me.SetColumnNull("HistLancImposto_mven")
-            Else
+            If Not IsColumnNull("HistLancImposto_mven") Then
                 objModeloVendaInfo.HistLancImposto_mven = Me.HistLancImposto_mven
             End If
 
             objModeloVendaInfo.CobrarHonorario_Mven = Me.CobrarHonorario_Mven
 
-            If IsColumnNull("PercentHonorario_Mven") Then
-                Me.SetColumnNull("PercentHonorario_Mven")
-            Else
+            If Not IsColumnNull("PercentHonorario_Mven") Then
                 objModeloVendaInfo.PercentHonorario_Mven = Me.PercentHonorario_Mven
             End If
 
-            If IsColumnNull("TipoContrato_Mven") Then
-                Me.SetColumnNull("TipoContrato_Mven")
-            Else
+            If Not IsColumnNull("TipoContrato_Mven") Then
                 objModeloVendaInfo.TipoContrato_Mven = Me.TipoContrato_Mven
             End If
 
-            If IsColumnNull("MetodoAmortizacao_Mven") Then
-                Me.SetColumnNull("MetodoAmortizacao_Mven")
-            Else
+            If Not IsColumnNull("MetodoAmortizacao_Mven") Then
                 objModeloVendaInfo.MetodoAmortizacao_Mven = Me.MetodoAmortizacao_Mven
             End If
 
-            If IsColumnNull("IndicePrecoPreObra_Mven") Then
-                Me.SetColumnNull("IndicePrecoPreObra_Mven")
-            Else
+            If Not IsColumnNull("IndicePrecoPreObra_Mven") Then
                 objModeloVendaInfo.IndicePrecoPreObra_Mven = Me.IndicePrecoPreObra_Mven
             End If
 
-            If IsColumnNull("IndicePrecoPosObra_Mven") Then
-                Me.SetColumnNull("IndicePrecoPosObra_Mven")
-            Else
+            If Not IsColumnNull("IndicePrecoPosObra_Mven") Then
                 objModeloVendaInfo.IndicePrecoPosObra_Mven = Me.IndicePrecoPosObra_Mven
             End If
 
-            If IsColumnNull("JurosAnualPercent_Mven") Then
-                Me.SetColumnNull("JurosAnualPercent_Mven")
-            Else
+            If Not IsColumnNull("JurosAnualPercent_Mven") Then
                 objModeloVendaInfo.JurosAnualPercent_Mven = Me.JurosAnualPercent_Mven
             End If
 
-            If IsColumnNull("AplicacaoJuros_Mven") Then
-                Me.SetColumnNull("AplicacaoJuros_Mven")
-            Else
+            If Not IsColumnNull("AplicacaoJuros_Mven") Then
                 objModeloVendaInfo.AplicacaoJuros_Mven = Me.AplicacaoJuros_Mven
             End If
 

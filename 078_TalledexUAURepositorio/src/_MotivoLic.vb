@@ -1703,26 +1703,18 @@ Public MustInherit Class _MotivoLic
             objMotivoLicInfo.DiasIden_MotL = Me.DiasIden_MotL
             ' For a null column the info field is not assigned, so it keeps its default value.
             ' Null and default cannot be told apart afterwards.
-            If Me.IsColumnNull("DescontaFerias_MotL") Then
-                Me.SetColumnNull("DescontaFerias_MotL")
-            Else
+            If Not Me.IsColumnNull("DescontaFerias_MotL") Then
                 objMotivoLicInfo.DescontaFerias_MotL = Me.DescontaFerias_MotL
             End If
             objMotivoLicInfo.NumMot_MotL = Me.NumMot_MotL
             objMotivoLicInfo.CodMotAfast_MotL = Me.CodMotAfast_MotL
-            If Me.IsColumnNull("DataAlt_MotL") Then
-                Me.SetColumnNull("DataAlt_MotL")
-            Else
+            If Not Me.IsColumnNull("DataAlt_MotL") Then
                 objMotivoLicInfo.DataAlt_MotL = Me.DataAlt_MotL
             End If
-            If Me.IsColumnNull("UsrAlt_MotL") Then
-                Me.SetColumnNull("UsrAlt_MotL")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_MotL") Then
                 objMotivoLicInfo.UsrAlt_MotL = Me.UsrAlt_MotL
             End If
-            If Me.IsColumnNull("Anexos_MotL") Then
-                Me.SetColumnNull("Anexos_MotL")
-            Else
+            If Not Me.IsColumnNull("Anexos_MotL") Then
                 objMotivoLicInfo.Anexos_MotL = Me.Anexos_MotL
             End If
         End If

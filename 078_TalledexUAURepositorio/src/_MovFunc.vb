@@ -2784,61 +2784,39 @@ Public MustInherit Class _MovFunc
 			objMovFuncInfo.Num_MovF = Me.Num_MovF
 			objMovFuncInfo.MesMov_MovF = Me.MesMov_MovF
 			' For a NULL column the info's value is left as it was created.
-			If (Me.IsColumnNull(ColumnNames.SemanaMov_MovF)) Then
-				SetColumnNull(ColumnNames.SemanaMov_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.SemanaMov_MovF) Then
 				objMovFuncInfo.SemanaMov_MovF = Me.SemanaMov_MovF
 			End If
 			objMovFuncInfo.TipoMov_MovF = Me.TipoMov_MovF
 			objMovFuncInfo.CodProvDesc_MovF = Me.CodProvDesc_MovF
-			If (Me.IsColumnNull(ColumnNames.Qtde_MovF)) Then
-				SetColumnNull(ColumnNames.Qtde_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Qtde_MovF) Then
 				objMovFuncInfo.Qtde_MovF = Me.Qtde_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.Valor_MovF)) Then
-				SetColumnNull(ColumnNames.Valor_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Valor_MovF) Then
 				objMovFuncInfo.Valor_MovF = Me.Valor_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.UsrAlt_MovF)) Then
-				SetColumnNull(ColumnNames.UsrAlt_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAlt_MovF) Then
 				objMovFuncInfo.UsrAlt_MovF = Me.UsrAlt_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.DataAlt_MovF)) Then
-				SetColumnNull(ColumnNames.DataAlt_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_MovF) Then
 				objMovFuncInfo.DataAlt_MovF = Me.DataAlt_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.Anexos_MovF)) Then
-				SetColumnNull(ColumnNames.Anexos_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_MovF) Then
 				objMovFuncInfo.Anexos_MovF = Me.Anexos_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.NumFer_MovF)) Then
-				SetColumnNull(ColumnNames.NumFer_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumFer_MovF) Then
 				objMovFuncInfo.NumFer_MovF = Me.NumFer_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.DataAnoAq_MovF)) Then
-				SetColumnNull(ColumnNames.DataAnoAq_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAnoAq_MovF) Then
 				objMovFuncInfo.DataAnoAq_MovF = Me.DataAnoAq_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.QtdeReal_MovF)) Then
-				SetColumnNull(ColumnNames.QtdeReal_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.QtdeReal_MovF) Then
 				objMovFuncInfo.QtdeReal_MovF = Me.QtdeReal_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.ParametroQtde_MovF)) Then
-				SetColumnNull(ColumnNames.ParametroQtde_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ParametroQtde_MovF) Then
 				objMovFuncInfo.ParametroQtde_MovF = Me.ParametroQtde_MovF
 			End If
-			If (Me.IsColumnNull(ColumnNames.NumReaj_MovF)) Then
-				SetColumnNull(ColumnNames.NumReaj_MovF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumReaj_MovF) Then
 				objMovFuncInfo.NumReaj_MovF = Me.NumReaj_MovF
 			End If
 

@@ -778,21 +778,15 @@ Public MustInherit Class _MovFuncObra
 
             ' A null column leaves the Info's field unassigned, so the caller sees the Info's own
             ' default for that field.
-            If IsColumnNull("UsrAlt_MovFObra") Then
-                MyBase.SetColumnNull("UsrAlt_MovFObra")
-            Else
+            If Not IsColumnNull("UsrAlt_MovFObra") Then
                 objMovFuncObraInfo.UsrAlt_MovFObra = Me.UsrAlt_MovFObra
             End If
 
-            If IsColumnNull("DataAlt_MovFObra") Then
-                MyBase.SetColumnNull("DataAlt_MovFObra")
-            Else
+            If Not IsColumnNull("DataAlt_MovFObra") Then
                 objMovFuncObraInfo.DataAlt_MovFObra = Me.DataAlt_MovFObra
             End If
 
-            If IsColumnNull("Anexos_MovFObra") Then
-                MyBase.SetColumnNull("Anexos_MovFObra")
-            Else
+            If Not IsColumnNull("Anexos_MovFObra") Then
                 objMovFuncObraInfo.Anexos_MovFObra = Me.Anexos_MovFObra
             End If
 

@@ -1870,19 +1870,13 @@ Public MustInherit Class _MovFuncVinculo
 				objMovFuncVinculoInfo.NumMovFBase_MovFVinc = NumMovFBase_MovFVinc				
 				objMovFuncVinculoInfo.ValorMovBase_MovFVinc = ValorMovBase_MovFVinc				
 				' A null nullable column leaves the matching info field at its default.
-				If IsColumnNull(MovFuncVinculo.ColumnNames.NumMovFDesc_MovFVinc) Then
-					SetColumnNull(MovFuncVinculo.ColumnNames.NumMovFDesc_MovFVinc)
-				Else	
+				If Not IsColumnNull(MovFuncVinculo.ColumnNames.NumMovFDesc_MovFVinc) Then
 					objMovFuncVinculoInfo.NumMovFDesc_MovFVinc = NumMovFDesc_MovFVinc				
 				End If	
-				If IsColumnNull(MovFuncVinculo.ColumnNames.ValorMovDesc_MovFVinc) Then
-					SetColumnNull(MovFuncVinculo.ColumnNames.ValorMovDesc_MovFVinc)
-				Else	
+				If Not IsColumnNull(MovFuncVinculo.ColumnNames.ValorMovDesc_MovFVinc) Then
 					objMovFuncVinculoInfo.ValorMovDesc_MovFVinc = ValorMovDesc_MovFVinc				
 				End If	
-				If IsColumnNull(MovFuncVinculo.ColumnNames.Anexos_MovFVinc) Then
-					SetColumnNull(MovFuncVinculo.ColumnNames.Anexos_MovFVinc)
-				Else	
+				If Not IsColumnNull(MovFuncVinculo.ColumnNames.Anexos_MovFVinc) Then
 					objMovFuncVinculoInfo.Anexos_MovFVinc = Anexos_MovFVinc				
 				End If	
 				objMovFuncVinculoInfo.UsrCad_MovFVinc = UsrCad_MovFVinc				

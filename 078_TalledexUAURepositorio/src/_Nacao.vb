@@ -1781,32 +1781,22 @@ Public MustInherit Class [_Nacao]
 		
 			objNacaoInfo.DataCad_Nacao = Me.DataCad_Nacao
 		
-			If MyBase.IsColumnNull("Anexos_Nacao") then
-                   MyBase.SetColumnNull("Anexos_Nacao")
-               Else
+			If Not MyBase.IsColumnNull("Anexos_Nacao") Then
 				objNacaoInfo.Anexos_Nacao = Me.Anexos_Nacao
 			End If
-			If MyBase.IsColumnNull("CodNacaoRAIS_Nacao") then
-                   MyBase.SetColumnNull("CodNacaoRAIS_Nacao")
-               Else
+			If Not MyBase.IsColumnNull("CodNacaoRAIS_Nacao") Then
 				objNacaoInfo.CodNacaoRAIS_Nacao = Me.CodNacaoRAIS_Nacao
 			End If
-			If MyBase.IsColumnNull("Nacionalidade_Nacao") then
-                   MyBase.SetColumnNull("Nacionalidade_Nacao")
-               Else
+			If Not MyBase.IsColumnNull("Nacionalidade_Nacao") Then
 				objNacaoInfo.Nacionalidade_Nacao = Me.Nacionalidade_Nacao
 			End If
-			If MyBase.IsColumnNull("CodBancoCentral_Nacao") then
-                   MyBase.SetColumnNull("CodBancoCentral_Nacao")
-               Else
+			If Not MyBase.IsColumnNull("CodBancoCentral_Nacao") Then
 				objNacaoInfo.CodBancoCentral_Nacao = Me.CodBancoCentral_Nacao
 			End If
 		
 			objNacaoInfo.AtInat_Nacao = Me.AtInat_Nacao
 		
-			If MyBase.IsColumnNull("ESocial_Nacao") then
-                   MyBase.SetColumnNull("ESocial_Nacao")
-               Else
+			If Not MyBase.IsColumnNull("ESocial_Nacao") Then
 				objNacaoInfo.ESocial_Nacao = Me.ESocial_Nacao
 			End If
 		End If	

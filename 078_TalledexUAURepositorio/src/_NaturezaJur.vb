@@ -1145,9 +1145,7 @@ Public MustInherit Class _NaturezaJur
             objNaturezaJurInfo.UsrCad_njr = Me.UsrCad_njr
             ' When Anexos_njr is null, the returned object leaves that field unset instead of
             ' copying a value.
-            If MyBase.IsColumnNull(ColumnNames.Anexos_njr) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_njr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_njr) Then
                 objNaturezaJurInfo.Anexos_njr = Me.Anexos_njr
             End If
 

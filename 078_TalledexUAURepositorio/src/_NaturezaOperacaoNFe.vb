@@ -1070,9 +1070,7 @@ Public MustInherit Class _NaturezaOperacaoNFe
             objNatureza.DataCad_nonfe = DataCad_nonfe
             objNatureza.UsrCad_nonfe = UsrCad_nonfe
             ' When FinalidadeNFe_nonfe is null, the info object keeps its default for that field.
-            If IsColumnNull("FinalidadeNFe_nonfe") Then
-                SetColumnNull("FinalidadeNFe_nonfe")
-            Else
+            If Not IsColumnNull("FinalidadeNFe_nonfe") Then
                 objNatureza.FinalidadeNFe_nonfe = FinalidadeNFe_nonfe
             End If
             objNatureza.NFReferenciada_nonfe = NFReferenciada_nonfe

@@ -3156,63 +3156,41 @@ Public MustInherit Class _NotaFiscalElet
 			' For nullable columns, the info's property is left unset when the column is NULL,
 			' so the info keeps its own null state for that column. The non-nullable columns
 			' are read directly.
-			If Me.IsColumnNull("ObsCancelamentoNFe_nfe") Then
-				Me.SetColumnNull("ObsCancelamentoNFe_nfe")
-			Else
+			If Not Me.IsColumnNull("ObsCancelamentoNFe_nfe") Then
 				varNotaFiscalEletInfo.ObsCancelamentoNFe_nfe = Me.ObsCancelamentoNFe_nfe
 			End If
 			varNotaFiscalEletInfo.NaturezaOperacaoNFe_nfe = Me.NaturezaOperacaoNFe_nfe
-			If Me.IsColumnNull("ObsNFe_nfe") Then
-				Me.SetColumnNull("ObsNFe_nfe")
-			Else
+			If Not Me.IsColumnNull("ObsNFe_nfe") Then
 				varNotaFiscalEletInfo.ObsNFe_nfe = Me.ObsNFe_nfe
 			End If
 			varNotaFiscalEletInfo.Situacao_nfe = Me.Situacao_nfe
-			If Me.IsColumnNull("Protocolo_nfe") Then
-				Me.SetColumnNull("Protocolo_nfe")
-			Else
+			If Not Me.IsColumnNull("Protocolo_nfe") Then
 				varNotaFiscalEletInfo.Protocolo_nfe = Me.Protocolo_nfe
 			End If
 			varNotaFiscalEletInfo.CRT_nfe = Me.CRT_nfe
-			If Me.IsColumnNull("ArquivoXML_nfe") Then
-				Me.SetColumnNull("ArquivoXML_nfe")
-			Else
+			If Not Me.IsColumnNull("ArquivoXML_nfe") Then
 				varNotaFiscalEletInfo.ArquivoXML_nfe = Me.ArquivoXML_nfe
 			End If
-			If Me.IsColumnNull("ProtocoloCancelamento_nfe") Then
-				Me.SetColumnNull("ProtocoloCancelamento_nfe")
-			Else
+			If Not Me.IsColumnNull("ProtocoloCancelamento_nfe") Then
 				varNotaFiscalEletInfo.ProtocoloCancelamento_nfe = Me.ProtocoloCancelamento_nfe
 			End If
-			If Me.IsColumnNull("ArquivoCanceladoXML_nfe") Then
-				Me.SetColumnNull("ArquivoCanceladoXML_nfe")
-			Else
+			If Not Me.IsColumnNull("ArquivoCanceladoXML_nfe") Then
 				varNotaFiscalEletInfo.ArquivoCanceladoXML_nfe = Me.ArquivoCanceladoXML_nfe
 			End If
-			If Me.IsColumnNull("ExigibilidadeISS_nfe") Then
-				Me.SetColumnNull("ExigibilidadeISS_nfe")
-			Else
+			If Not Me.IsColumnNull("ExigibilidadeISS_nfe") Then
 				varNotaFiscalEletInfo.ExigibilidadeISS_nfe = Me.ExigibilidadeISS_nfe
 			End If
-			If Me.IsColumnNull("IncentivoFiscalISS_nfe") Then
-				Me.SetColumnNull("IncentivoFiscalISS_nfe")
-			Else
+			If Not Me.IsColumnNull("IncentivoFiscalISS_nfe") Then
 				varNotaFiscalEletInfo.IncentivoFiscalISS_nfe = Me.IncentivoFiscalISS_nfe
 			End If
-			If Me.IsColumnNull("NumSeqCancelamentoNFe_nfe") Then
-				Me.SetColumnNull("NumSeqCancelamentoNFe_nfe")
-			Else
+			If Not Me.IsColumnNull("NumSeqCancelamentoNFe_nfe") Then
 				varNotaFiscalEletInfo.NumSeqCancelamentoNFe_nfe = Me.NumSeqCancelamentoNFe_nfe
 			End If
 			varNotaFiscalEletInfo.FinalidadeNFe_nfe = Me.FinalidadeNFe_nfe
-			If Me.IsColumnNull("TipoDebito_nfe") Then
-				Me.SetColumnNull("TipoDebito_nfe")
-			Else
+			If Not Me.IsColumnNull("TipoDebito_nfe") Then
 				varNotaFiscalEletInfo.TipoDebito_nfe = Me.TipoDebito_nfe
 			End If
-			If Me.IsColumnNull("TipoNFCredito_nfe") Then
-				Me.SetColumnNull("TipoNFCredito_nfe")
-			Else
+			If Not Me.IsColumnNull("TipoNFCredito_nfe") Then
 				varNotaFiscalEletInfo.TipoNFCredito_nfe = Me.TipoNFCredito_nfe
 			End If
 		End If

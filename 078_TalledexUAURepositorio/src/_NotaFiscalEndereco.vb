@@ -1717,46 +1717,29 @@ Public MustInherit Class _NotaFiscalEndereco
             objNotaFiscalEnderecoInfo.Empresa_NfEnd = Me.Empresa_NfEnd
             objNotaFiscalEnderecoInfo.NumNf_NfEnd = Me.NumNf_NfEnd
             objNotaFiscalEnderecoInfo.Tipo_NfEnd = Me.Tipo_NfEnd
-            ' For a null column the matching Info property is left unassigned. The
-            ' SetColumnNull call acts on this entity's current row, not on the Info.
-            If Me.IsColumnNull(ColumnNames.NumBrrLogBrr_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.NumBrrLogBrr_NfEnd)
-            Else
+            ' For a null column the matching Info property is left unassigned.
+            If Not Me.IsColumnNull(ColumnNames.NumBrrLogBrr_NfEnd) Then
                 objNotaFiscalEnderecoInfo.NumBrrLogBrr_NfEnd = Me.NumBrrLogBrr_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.NumLogrLogBrr_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.NumLogrLogBrr_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumLogrLogBrr_NfEnd) Then
                 objNotaFiscalEnderecoInfo.NumLogrLogBrr_NfEnd = Me.NumLogrLogBrr_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.NumEnd_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.NumEnd_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumEnd_NfEnd) Then
                 objNotaFiscalEnderecoInfo.NumEnd_NfEnd = Me.NumEnd_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.Compl_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.Compl_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Compl_NfEnd) Then
                 objNotaFiscalEnderecoInfo.Compl_NfEnd = Me.Compl_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.CNPJ_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.CNPJ_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CNPJ_NfEnd) Then
                 objNotaFiscalEnderecoInfo.CNPJ_NfEnd = Me.CNPJ_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.TipoPes_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.TipoPes_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoPes_NfEnd) Then
                 objNotaFiscalEnderecoInfo.TipoPes_NfEnd = Me.TipoPes_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.InscrEst_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.InscrEst_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.InscrEst_NfEnd) Then
                 objNotaFiscalEnderecoInfo.InscrEst_NfEnd = Me.InscrEst_NfEnd
             End If
-            If Me.IsColumnNull(ColumnNames.InscrMunic_NfEnd) Then
-                MyBase.SetColumnNull(ColumnNames.InscrMunic_NfEnd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.InscrMunic_NfEnd) Then
                 objNotaFiscalEnderecoInfo.InscrMunic_NfEnd = Me.InscrMunic_NfEnd
             End If
             ' Estrangeiro_NfEnd is copied without a null test, unlike the columns above.

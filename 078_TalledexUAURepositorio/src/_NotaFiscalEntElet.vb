@@ -915,42 +915,28 @@ Private _aggregateClause As AggregateClause = Nothing
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Empresa_nfee = Me.Empresa_nfee
             objInfo.NumNfe_nfee = Me.NumNfe_nfee
-            If Me.IsColumnNull("ObsCancelamentoNFe_nfee") Then
-                Me.SetColumnNull("ObsCancelamentoNFe_nfee")
-            Else
+            If Not Me.IsColumnNull("ObsCancelamentoNFe_nfee") Then
                 objInfo.ObsCancelamentoNFe_nfee = Me.ObsCancelamentoNFe_nfee
             End If
             objInfo.NaturezaOperacaoNFe_nfee = Me.NaturezaOperacaoNFe_nfee
-            If Me.IsColumnNull("ObsNFe_nfee") Then
-                Me.SetColumnNull("ObsNFe_nfee")
-            Else
+            If Not Me.IsColumnNull("ObsNFe_nfee") Then
                 objInfo.ObsNFe_nfee = Me.ObsNFe_nfee
             End If
             objInfo.Situacao_nfee = Me.Situacao_nfee
-            If Me.IsColumnNull("Protocolo_nfee") Then
-                Me.SetColumnNull("Protocolo_nfee")
-            Else
+            If Not Me.IsColumnNull("Protocolo_nfee") Then
                 objInfo.Protocolo_nfee = Me.Protocolo_nfee
             End If
             objInfo.CRT_nfee = Me.CRT_nfee
-            If Me.IsColumnNull("ArquivoXML_nfee") Then
-                Me.SetColumnNull("ArquivoXML_nfee")
-            Else
+            If Not Me.IsColumnNull("ArquivoXML_nfee") Then
                 objInfo.ArquivoXML_nfee = Me.ArquivoXML_nfee
             End If
-            If Me.IsColumnNull("ProtocoloCancelamento_nfee") Then
-                Me.SetColumnNull("ProtocoloCancelamento_nfee")
-            Else
+            If Not Me.IsColumnNull("ProtocoloCancelamento_nfee") Then
                 objInfo.ProtocoloCancelamento_nfee = Me.ProtocoloCancelamento_nfee
             End If
-            If Me.IsColumnNull("ArquivoCanceladoXML_nfee") Then
-                Me.SetColumnNull("ArquivoCanceladoXML_nfee")
-            Else
+            If Not Me.IsColumnNull("ArquivoCanceladoXML_nfee") Then
                 objInfo.ArquivoCanceladoXML_nfee = Me.ArquivoCanceladoXML_nfee
             End If
-            If Me.IsColumnNull("NumSeqCancelamentoNFe_nfee") Then
-                Me.SetColumnNull("NumSeqCancelamentoNFe_nfee")
-            Else
+            If Not Me.IsColumnNull("NumSeqCancelamentoNFe_nfee") Then
                 objInfo.NumSeqCancelamentoNFe_nfee = Me.NumSeqCancelamentoNFe_nfee
             End If
         End If

@@ -425,34 +425,22 @@ Partial Public MustInherit Class _NotaFiscalEntTotalProduto
             objNotaFiscalEntTotalProdutoInfo.ValIBSMunicipio_nfetp = ValIBSMunicipio_nfetp
             ' The six nullable columns are copied only when they hold a value. Otherwise the info
             ' property is left as it was created.
-            If IsColumnNull(ColumnNames.NumCimpCBS_nfetp) Then
-                SetColumnNull(ColumnNames.NumCimpCBS_nfetp)
-            Else
+            If Not IsColumnNull(ColumnNames.NumCimpCBS_nfetp) Then
                 objNotaFiscalEntTotalProdutoInfo.NumCimpCBS_nfetp = NumCimpCBS_nfetp
             End If
-            If IsColumnNull(ColumnNames.NumCimpIBSUF_nfetp) Then
-                SetColumnNull(ColumnNames.NumCimpIBSUF_nfetp)
-            Else
+            If Not IsColumnNull(ColumnNames.NumCimpIBSUF_nfetp) Then
                 objNotaFiscalEntTotalProdutoInfo.NumCimpIBSUF_nfetp = NumCimpIBSUF_nfetp
             End If
-            If IsColumnNull(ColumnNames.NumCimpIBSMun_nfetp) Then
-                SetColumnNull(ColumnNames.NumCimpIBSMun_nfetp)
-            Else
+            If Not IsColumnNull(ColumnNames.NumCimpIBSMun_nfetp) Then
                 objNotaFiscalEntTotalProdutoInfo.NumCimpIBSMun_nfetp = NumCimpIBSMun_nfetp
             End If
-            If IsColumnNull(ColumnNames.CodImpostoCBS_nfetp) Then
-                SetColumnNull(ColumnNames.CodImpostoCBS_nfetp)
-            Else
+            If Not IsColumnNull(ColumnNames.CodImpostoCBS_nfetp) Then
                 objNotaFiscalEntTotalProdutoInfo.CodImpostoCBS_nfetp = CodImpostoCBS_nfetp
             End If
-            If IsColumnNull(ColumnNames.CodImpostoIBSUF_nfetp) Then
-                SetColumnNull(ColumnNames.CodImpostoIBSUF_nfetp)
-            Else
+            If Not IsColumnNull(ColumnNames.CodImpostoIBSUF_nfetp) Then
                 objNotaFiscalEntTotalProdutoInfo.CodImpostoIBSUF_nfetp = CodImpostoIBSUF_nfetp
             End If
-            If IsColumnNull(ColumnNames.CodImpostoIBSMun_nfetp) Then
-                SetColumnNull(ColumnNames.CodImpostoIBSMun_nfetp)
-            Else
+            If Not IsColumnNull(ColumnNames.CodImpostoIBSMun_nfetp) Then
                 objNotaFiscalEntTotalProdutoInfo.CodImpostoIBSMun_nfetp = CodImpostoIBSMun_nfetp
             End If
 

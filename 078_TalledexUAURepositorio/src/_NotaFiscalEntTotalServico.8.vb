@@ -24,21 +24,17 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
             dataInfo.Empresa_nfets = Empresa_nfets
             dataInfo.NumNfe_nfets = NumNfe_nfets
             ' For nullable columns the typed property is read only after IsColumnNull returns
-            ' False. When the column is null, SetColumnNull is called on this entity's own column
-            ' and the dataInfo field is not assigned, so it keeps its initial value.
-            If IsColumnNull("ISSNota_nfets") Then
-                SetColumnNull("ISSNota_nfets")
-            Else
+            ' False. When the column is null, the dataInfo field is not assigned, so it keeps its
+            ' initial value.
+            If Not IsColumnNull("ISSNota_nfets") Then
                 dataInfo.ISSNota_nfets = ISSNota_nfets
             End If
-            If IsColumnNull("PorcISS_nfets") Then
-                SetColumnNull("PorcISS_nfets")
-            Else
+            If Not IsColumnNull("PorcISS_nfets") Then
                 dataInfo.PorcISS_nfets = PorcISS_nfets
             End If
             ' This and the other unguarded lines read the typed property directly. A column that
-            ' can hold null needs the IsColumnNull/SetColumnNull pair used above if the info field
-            ' is to keep its initial value in that case.
+            ' can hold null needs the IsColumnNull test used above if the info field is to keep
+            ' its initial value in that case.
             dataInfo.ValTotServ_nfets = ValTotServ_nfets
             dataInfo.OrigemBaseCalcISS_nfets = OrigemBaseCalcISS_nfets
             dataInfo.ValISS_nfets = ValISS_nfets
@@ -64,38 +60,26 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
             dataInfo.ValINSS_nfets = ValINSS_nfets
             dataInfo.DeduzirNfINSS_nfets = DeduzirNfINSS_nfets
             dataInfo.ValBenSociais_nfets = ValBenSociais_nfets
-            If IsColumnNull("CodImpostoIRRF_nfets") Then
-                SetColumnNull("CodImpostoIRRF_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoIRRF_nfets") Then
                 dataInfo.CodImpostoIRRF_nfets = CodImpostoIRRF_nfets
             End If
-            If IsColumnNull("CodImpostoPIS_nfets") Then
-                SetColumnNull("CodImpostoPIS_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoPIS_nfets") Then
                 dataInfo.CodImpostoPIS_nfets = CodImpostoPIS_nfets
             End If
-            If IsColumnNull("CodImpostoCOFINS_nfets") Then
-                SetColumnNull("CodImpostoCOFINS_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoCOFINS_nfets") Then
                 dataInfo.CodImpostoCOFINS_nfets = CodImpostoCOFINS_nfets
             End If
-            ' The string passed to IsColumnNull and SetColumnNull must match the column name
-            ' exactly. This tax is spelled CSSL in the CodImposto, Porc, OrigemBaseCalc, Val and
-            ' Deduzir columns, but CSLL in NumCimpCSLL_nfets and CSLLPossuiDiferencaXML_nfets, so
-            ' each literal must be kept as written.
-            If IsColumnNull("CodImpostoCSSL_nfets") Then
-                SetColumnNull("CodImpostoCSSL_nfets")
-            Else
+            ' The string passed to IsColumnNull must match the column name exactly. This tax is
+            ' spelled CSSL in the CodImposto, Porc, OrigemBaseCalc, Val and Deduzir columns, but
+            ' CSLL in NumCimpCSLL_nfets and CSLLPossuiDiferencaXML_nfets, so each literal must be
+            ' kept as written.
+            If Not IsColumnNull("CodImpostoCSSL_nfets") Then
                 dataInfo.CodImpostoCSSL_nfets = CodImpostoCSSL_nfets
             End If
-            If IsColumnNull("CodImpostoINSS_nfets") Then
-                SetColumnNull("CodImpostoINSS_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoINSS_nfets") Then
                 dataInfo.CodImpostoINSS_nfets = CodImpostoINSS_nfets
             End If
-            If IsColumnNull("CodImpostoISS_nfets") Then
-                SetColumnNull("CodImpostoISS_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoISS_nfets") Then
                 dataInfo.CodImpostoISS_nfets = CodImpostoISS_nfets
             End If
             dataInfo.PorcBaseCalculoISS_nfets = PorcBaseCalculoISS_nfets
@@ -115,36 +99,24 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
             dataInfo.ValPisCredito_nfets = ValPisCredito_nfets
             dataInfo.ValBaseCofinsCredito_nfets = ValBaseCofinsCredito_nfets
             dataInfo.ValCofinsCredito_nfets = ValCofinsCredito_nfets
-            If IsColumnNull("NumCimpISS_nfets") Then
-                SetColumnNull("NumCimpISS_nfets")
-            Else
+            If Not IsColumnNull("NumCimpISS_nfets") Then
                 dataInfo.NumCimpISS_nfets = NumCimpISS_nfets
             End If
-            If IsColumnNull("NumCimpIRRF_nfets") Then
-                SetColumnNull("NumCimpIRRF_nfets")
-            Else
+            If Not IsColumnNull("NumCimpIRRF_nfets") Then
                 dataInfo.NumCimpIRRF_nfets = NumCimpIRRF_nfets
             End If
-            If IsColumnNull("NumCimpPIS_nfets") Then
-                SetColumnNull("NumCimpPIS_nfets")
-            Else
+            If Not IsColumnNull("NumCimpPIS_nfets") Then
                 dataInfo.NumCimpPIS_nfets = NumCimpPIS_nfets
             End If
-            If IsColumnNull("NumCimpCOFINS_nfets") Then
-                SetColumnNull("NumCimpCOFINS_nfets")
-            Else
+            If Not IsColumnNull("NumCimpCOFINS_nfets") Then
                 dataInfo.NumCimpCOFINS_nfets = NumCimpCOFINS_nfets
             End If
             ' Spelled CSLL here, while CodImpostoCSSL_nfets above uses CSSL. The literal follows
             ' this column's own name, not the other group's.
-            If IsColumnNull("NumCimpCSLL_nfets") Then
-                SetColumnNull("NumCimpCSLL_nfets")
-            Else
+            If Not IsColumnNull("NumCimpCSLL_nfets") Then
                 dataInfo.NumCimpCSLL_nfets = NumCimpCSLL_nfets
             End If
-            If IsColumnNull("NumCimpINSS_nfets") Then
-                SetColumnNull("NumCimpINSS_nfets")
-            Else
+            If Not IsColumnNull("NumCimpINSS_nfets") Then
                 dataInfo.NumCimpINSS_nfets = NumCimpINSS_nfets
             End If
             dataInfo.OrigemBaseCalcINSSAdicional_nfets = OrigemBaseCalcINSSAdicional_nfets
@@ -153,9 +125,7 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
             dataInfo.DeduzirNfINSSAdicional_nfets = DeduzirNfINSSAdicional_nfets
             ' Of the INSSAdicional columns, only TipoINSSAdicional_nfets is null-guarded. The
             ' origin, rates, flag and amounts around it are copied with no check.
-            If IsColumnNull("TipoINSSAdicional_nfets") Then
-                SetColumnNull("TipoINSSAdicional_nfets")
-            Else
+            If Not IsColumnNull("TipoINSSAdicional_nfets") Then
                 dataInfo.TipoINSSAdicional_nfets = TipoINSSAdicional_nfets
             End If
             dataInfo.ValINSSAdicional_nfets = ValINSSAdicional_nfets
@@ -180,38 +150,26 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
             dataInfo.ValIBSMunicipio_nfets = ValIBSMunicipio_nfets
             ' These columns use the suffix Mun, not Municipio as in the IBS rate and value
             ' columns. The literal must use the column's own spelling.
-            If IsColumnNull("NumCimpCBS_nfets") Then
-                SetColumnNull("NumCimpCBS_nfets")
-            Else
+            If Not IsColumnNull("NumCimpCBS_nfets") Then
                 dataInfo.NumCimpCBS_nfets = NumCimpCBS_nfets
             End If
-            If IsColumnNull("NumCimpIBSUF_nfets") Then
-                SetColumnNull("NumCimpIBSUF_nfets")
-            Else
+            If Not IsColumnNull("NumCimpIBSUF_nfets") Then
                 dataInfo.NumCimpIBSUF_nfets = NumCimpIBSUF_nfets
             End If
-            If IsColumnNull("NumCimpIBSMun_nfets") Then
-                SetColumnNull("NumCimpIBSMun_nfets")
-            Else
+            If Not IsColumnNull("NumCimpIBSMun_nfets") Then
                 dataInfo.NumCimpIBSMun_nfets = NumCimpIBSMun_nfets
             End If
             ' The two reduction percentages are copied with no null check, unlike the CodImposto
             ' columns for the same taxes just below.
             dataInfo.PorcentReducaoCBS_nfets = PorcentReducaoCBS_nfets
             dataInfo.PorcentReducaoIBS_nfets = PorcentReducaoIBS_nfets
-            If IsColumnNull("CodImpostoCBS_nfets") Then
-                SetColumnNull("CodImpostoCBS_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoCBS_nfets") Then
                 dataInfo.CodImpostoCBS_nfets = CodImpostoCBS_nfets
             End If
-            If IsColumnNull("CodImpostoIBSUF_nfets") Then
-                SetColumnNull("CodImpostoIBSUF_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoIBSUF_nfets") Then
                 dataInfo.CodImpostoIBSUF_nfets = CodImpostoIBSUF_nfets
             End If
-            If IsColumnNull("CodImpostoIBSMun_nfets") Then
-                SetColumnNull("CodImpostoIBSMun_nfets")
-            Else
+            If Not IsColumnNull("CodImpostoIBSMun_nfets") Then
                 dataInfo.CodImpostoIBSMun_nfets = CodImpostoIBSMun_nfets
             End If
         End If

@@ -1393,21 +1393,15 @@ Public MustInherit Class _NotaFiscalLoteNFe
 				dataInfo.DataEnvio_nfle = Me.DataEnvio_nfle		
 				' A null column is not assigned on the returned object, so that field stays at its
 				' own default or null state there.
-				If MyBase.IsColumnNull("NumRecibo_nfle") Then
-					MyBase.SetColumnNull("NumRecibo_nfle")
-				Else
+				If Not MyBase.IsColumnNull("NumRecibo_nfle") Then
 					dataInfo.NumRecibo_nfle = Me.NumRecibo_nfle
 				End If
 						
-				If MyBase.IsColumnNull("ObsRetorno_nfle") Then
-					MyBase.SetColumnNull("ObsRetorno_nfle")
-				Else
+				If Not MyBase.IsColumnNull("ObsRetorno_nfle") Then
 					dataInfo.ObsRetorno_nfle = Me.ObsRetorno_nfle
 				End If
 						
-				If MyBase.IsColumnNull("Usrcad_nfle") Then
-					MyBase.SetColumnNull("Usrcad_nfle")
-				Else
+				If Not MyBase.IsColumnNull("Usrcad_nfle") Then
 					dataInfo.Usrcad_nfle = Me.Usrcad_nfle
 				End If
 						

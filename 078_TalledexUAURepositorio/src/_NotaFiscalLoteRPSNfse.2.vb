@@ -156,9 +156,7 @@ Partial Public MustInherit Class _NotaFiscalLoteRPSNfse
 			objNotaFiscalLoteRPSNfseInfo.DataCad_nflt = Me.DataCad_nflt
 
 			' A NULL ObsRetorno_nflt is left unset on the returned info object.
-			If Me.IsColumnNull(ColumnNames.ObsRetorno_nflt) Then
-				Me.SetColumnNull(ColumnNames.ObsRetorno_nflt)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ObsRetorno_nflt) Then
 				objNotaFiscalLoteRPSNfseInfo.ObsRetorno_nflt = Me.ObsRetorno_nflt
 			End If
 

@@ -1075,19 +1075,13 @@ End Sub
         If DefaultView.EOF = True Or DefaultView.BOF = True Then
         Else
             objInfo.NumNflt_nflr = NumNflt_nflr
-            If MyBase.IsColumnNull(ColumnNames.NumProtocoloRec_nflr) Then
-                MyBase.SetColumnNull(ColumnNames.NumProtocoloRec_nflr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumProtocoloRec_nflr) Then
                 objInfo.NumProtocoloRec_nflr = NumProtocoloRec_nflr
             End If
-            If MyBase.IsColumnNull(ColumnNames.SituacaoLote_nflr) Then
-                MyBase.SetColumnNull(ColumnNames.SituacaoLote_nflr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.SituacaoLote_nflr) Then
                 objInfo.SituacaoLote_nflr = SituacaoLote_nflr
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumLote_nflr) Then
-                MyBase.SetColumnNull(ColumnNames.NumLote_nflr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumLote_nflr) Then
                 objInfo.NumLote_nflr = NumLote_nflr
             End If
         End If

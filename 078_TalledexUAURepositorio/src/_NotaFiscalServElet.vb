@@ -2536,131 +2536,81 @@ objNotaFiscalServEletInfo.Empresa_nfse = Me.Empresa_nfse
 objNotaFiscalServEletInfo.NumNf_nfse = Me.NumNf_nfse
 ' A null column is left unassigned in the returned info; only non-null values are
 ' copied across.
-If MyBase.IsColumnNull("CodVerificacao_nfse") Then
-	MyBase.SetColumnNull("CodVerificacao_nfse")
-Else
+If Not MyBase.IsColumnNull("CodVerificacao_nfse") Then
 	objNotaFiscalServEletInfo.CodVerificacao_nfse = Me.CodVerificacao_nfse
 End If
-If MyBase.IsColumnNull("NaturezaOperacao_nfse") Then
-	MyBase.SetColumnNull("NaturezaOperacao_nfse")
-Else
+If Not MyBase.IsColumnNull("NaturezaOperacao_nfse") Then
 	objNotaFiscalServEletInfo.NaturezaOperacao_nfse = Me.NaturezaOperacao_nfse
 End If
-If MyBase.IsColumnNull("RegimeEspecialTributacao_nfse") Then
-	MyBase.SetColumnNull("RegimeEspecialTributacao_nfse")
-Else
+If Not MyBase.IsColumnNull("RegimeEspecialTributacao_nfse") Then
 	objNotaFiscalServEletInfo.RegimeEspecialTributacao_nfse = Me.RegimeEspecialTributacao_nfse
 End If
-If MyBase.IsColumnNull("OptanteSimplesNacional_nfse") Then
-	MyBase.SetColumnNull("OptanteSimplesNacional_nfse")
-Else
+If Not MyBase.IsColumnNull("OptanteSimplesNacional_nfse") Then
 	objNotaFiscalServEletInfo.OptanteSimplesNacional_nfse = Me.OptanteSimplesNacional_nfse
 End If
-If MyBase.IsColumnNull("IncetivadorCultural_nfse") Then
-	MyBase.SetColumnNull("IncetivadorCultural_nfse")
-Else
+If Not MyBase.IsColumnNull("IncetivadorCultural_nfse") Then
 	objNotaFiscalServEletInfo.IncetivadorCultural_nfse = Me.IncetivadorCultural_nfse
 End If
-If MyBase.IsColumnNull("CodTributacaoMunicipio_nfse") Then
-	MyBase.SetColumnNull("CodTributacaoMunicipio_nfse")
-Else
+If Not MyBase.IsColumnNull("CodTributacaoMunicipio_nfse") Then
 	objNotaFiscalServEletInfo.CodTributacaoMunicipio_nfse = Me.CodTributacaoMunicipio_nfse
 End If
-If MyBase.IsColumnNull("NumGuia_nfse") Then
-	MyBase.SetColumnNull("NumGuia_nfse")
-Else
+If Not MyBase.IsColumnNull("NumGuia_nfse") Then
 	objNotaFiscalServEletInfo.NumGuia_nfse = Me.NumGuia_nfse
 End If
-If MyBase.IsColumnNull("DataQuitacaoGuia_nfse") Then
-	MyBase.SetColumnNull("DataQuitacaoGuia_nfse")
-Else
+If Not MyBase.IsColumnNull("DataQuitacaoGuia_nfse") Then
 	objNotaFiscalServEletInfo.DataQuitacaoGuia_nfse = Me.DataQuitacaoGuia_nfse
 End If
-If MyBase.IsColumnNull("EmpresaNfSub_nfse") Then
-	MyBase.SetColumnNull("EmpresaNfSub_nfse")
-Else
+If Not MyBase.IsColumnNull("EmpresaNfSub_nfse") Then
 	objNotaFiscalServEletInfo.EmpresaNfSub_nfse = Me.EmpresaNfSub_nfse
 End If
-If MyBase.IsColumnNull("NumNfSub_nfse") Then
-	MyBase.SetColumnNull("NumNfSub_nfse")
-Else
+If Not MyBase.IsColumnNull("NumNfSub_nfse") Then
 	objNotaFiscalServEletInfo.NumNfSub_nfse = Me.NumNfSub_nfse
 End If
-If MyBase.IsColumnNull("CEIObra_nfse") Then
-	MyBase.SetColumnNull("CEIObra_nfse")
-Else
+If Not MyBase.IsColumnNull("CEIObra_nfse") Then
 	objNotaFiscalServEletInfo.CEIObra_nfse = Me.CEIObra_nfse
 End If
-If MyBase.IsColumnNull("CodigoART_nfse") Then
-	MyBase.SetColumnNull("CodigoART_nfse")
-Else
+If Not MyBase.IsColumnNull("CodigoART_nfse") Then
 	objNotaFiscalServEletInfo.CodigoART_nfse = Me.CodigoART_nfse
 End If
-If MyBase.IsColumnNull("MatriculaObraPrefeitura_nfse") Then
-	MyBase.SetColumnNull("MatriculaObraPrefeitura_nfse")
-Else
+If Not MyBase.IsColumnNull("MatriculaObraPrefeitura_nfse") Then
 	objNotaFiscalServEletInfo.MatriculaObraPrefeitura_nfse = Me.MatriculaObraPrefeitura_nfse
 End If
 ' AmbienteEmissao_nfse is read with no null check, unlike the columns around it.
 objNotaFiscalServEletInfo.AmbienteEmissao_nfse = Me.AmbienteEmissao_nfse
-If MyBase.IsColumnNull("ChaveNFSe_nfse") Then
-	MyBase.SetColumnNull("ChaveNFSe_nfse")
-Else
+If Not MyBase.IsColumnNull("ChaveNFSe_nfse") Then
 	objNotaFiscalServEletInfo.ChaveNFSe_nfse = Me.ChaveNFSe_nfse
 End If
-If MyBase.IsColumnNull("ArquivoXML_nfse") Then
-	MyBase.SetColumnNull("ArquivoXML_nfse")
-Else
+If Not MyBase.IsColumnNull("ArquivoXML_nfse") Then
 	objNotaFiscalServEletInfo.ArquivoXML_nfse = Me.ArquivoXML_nfse
 End If
-If MyBase.IsColumnNull("STCBS_nfse") Then
-	MyBase.SetColumnNull("STCBS_nfse")
-Else
+If Not MyBase.IsColumnNull("STCBS_nfse") Then
 	objNotaFiscalServEletInfo.STCBS_nfse = Me.STCBS_nfse
 End If
-If MyBase.IsColumnNull("NumSTCBS_nfse") Then
-	MyBase.SetColumnNull("NumSTCBS_nfse")
-Else
+If Not MyBase.IsColumnNull("NumSTCBS_nfse") Then
 	objNotaFiscalServEletInfo.NumSTCBS_nfse = Me.NumSTCBS_nfse
 End If
-If MyBase.IsColumnNull("ClassTribCBS_nfse") Then
-	MyBase.SetColumnNull("ClassTribCBS_nfse")
-Else
+If Not MyBase.IsColumnNull("ClassTribCBS_nfse") Then
 	objNotaFiscalServEletInfo.ClassTribCBS_nfse = Me.ClassTribCBS_nfse
 End If
-If MyBase.IsColumnNull("NumCTCBS_nfse") Then
-	MyBase.SetColumnNull("NumCTCBS_nfse")
-Else
+If Not MyBase.IsColumnNull("NumCTCBS_nfse") Then
 	objNotaFiscalServEletInfo.NumCTCBS_nfse = Me.NumCTCBS_nfse
 End If
-If MyBase.IsColumnNull("STCBSReg_nfse") Then
-	MyBase.SetColumnNull("STCBSReg_nfse")
-Else
+If Not MyBase.IsColumnNull("STCBSReg_nfse") Then
 	objNotaFiscalServEletInfo.STCBSReg_nfse = Me.STCBSReg_nfse
 End If
-If MyBase.IsColumnNull("NumSTCBSReg_nfse") Then
-	MyBase.SetColumnNull("NumSTCBSReg_nfse")
-Else
+If Not MyBase.IsColumnNull("NumSTCBSReg_nfse") Then
 	objNotaFiscalServEletInfo.NumSTCBSReg_nfse = Me.NumSTCBSReg_nfse
 End If
-If MyBase.IsColumnNull("ClassTribCBSReg_nfse") Then
-	MyBase.SetColumnNull("ClassTribCBSReg_nfse")
-Else
+If Not MyBase.IsColumnNull("ClassTribCBSReg_nfse") Then
 	objNotaFiscalServEletInfo.ClassTribCBSReg_nfse = Me.ClassTribCBSReg_nfse
 End If
-If MyBase.IsColumnNull("NumCTCBSReg_nfse") Then
-	MyBase.SetColumnNull("NumCTCBSReg_nfse")
-Else
+If Not MyBase.IsColumnNull("NumCTCBSReg_nfse") Then
 	objNotaFiscalServEletInfo.NumCTCBSReg_nfse = Me.NumCTCBSReg_nfse
 End If
-If MyBase.IsColumnNull("CodigoTiop_nfse") Then
-	MyBase.SetColumnNull("CodigoTiop_nfse")
-Else
+If Not MyBase.IsColumnNull("CodigoTiop_nfse") Then
 	objNotaFiscalServEletInfo.CodigoTiop_nfse = Me.CodigoTiop_nfse
 End If
-If MyBase.IsColumnNull("TipoOperacao_nfse") Then
-	MyBase.SetColumnNull("TipoOperacao_nfse")
-Else
+If Not MyBase.IsColumnNull("TipoOperacao_nfse") Then
 	objNotaFiscalServEletInfo.TipoOperacao_nfse = Me.TipoOperacao_nfse
 End If
 End If

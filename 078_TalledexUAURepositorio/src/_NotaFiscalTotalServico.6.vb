@@ -27,9 +27,7 @@ __notaFiscalTotalServicoInfo.Empresa_nfts = Me.Empresa_nfts
 ' its name string, which must match the name in NotaFiscalTotalServicoColumnNames
 ' exactly. When the column is null, the info property is not assigned and keeps
 ' its default.
-If Me.IsColumnNull("ISSNota_nfts") Then
-	Me.SetColumnNull("ISSNota_nfts")
-Else
+If Not Me.IsColumnNull("ISSNota_nfts") Then
 	' Only ISSNota, the CodImposto columns and the NumCimp columns go through a
 	' null check. Every other column in this method is read and assigned with no
 	' check.
@@ -86,34 +84,22 @@ End If
             __notaFiscalTotalServicoInfo.IncideDescTotServ_nfts = Me.IncideDescTotServ_nfts
 ' All six CodImposto columns are nullable VarChar(10) codes. Each one is guarded
 ' separately so that a null in one does not stop the others from being copied.
-If Me.IsColumnNull("CodImpostoIRRF_nfts") Then
-	Me.SetColumnNull("CodImpostoIRRF_nfts")
-Else
+If Not Me.IsColumnNull("CodImpostoIRRF_nfts") Then
 	__notaFiscalTotalServicoInfo.CodImpostoIRRF_nfts = Me.CodImpostoIRRF_nfts
 End If
-If Me.IsColumnNull("CodImpostoPIS_nfts") Then
-	Me.SetColumnNull("CodImpostoPIS_nfts")
-Else
+If Not Me.IsColumnNull("CodImpostoPIS_nfts") Then
 	__notaFiscalTotalServicoInfo.CodImpostoPIS_nfts = Me.CodImpostoPIS_nfts
 End If
-If Me.IsColumnNull("CodImpostoCOFINS_nfts") Then
-	Me.SetColumnNull("CodImpostoCOFINS_nfts")
-Else
+If Not Me.IsColumnNull("CodImpostoCOFINS_nfts") Then
 	__notaFiscalTotalServicoInfo.CodImpostoCOFINS_nfts = Me.CodImpostoCOFINS_nfts
 End If
-If Me.IsColumnNull("CodImpostoCSSL_nfts") Then
-	Me.SetColumnNull("CodImpostoCSSL_nfts")
-Else
+If Not Me.IsColumnNull("CodImpostoCSSL_nfts") Then
 	__notaFiscalTotalServicoInfo.CodImpostoCSSL_nfts = Me.CodImpostoCSSL_nfts
 End If
-If Me.IsColumnNull("CodImpostoINSS_nfts") Then
-	Me.SetColumnNull("CodImpostoINSS_nfts")
-Else
+If Not Me.IsColumnNull("CodImpostoINSS_nfts") Then
 	__notaFiscalTotalServicoInfo.CodImpostoINSS_nfts = Me.CodImpostoINSS_nfts
 End If
-If Me.IsColumnNull("CodImpostoISS_nfts") Then
-	Me.SetColumnNull("CodImpostoISS_nfts")
-Else
+If Not Me.IsColumnNull("CodImpostoISS_nfts") Then
 	__notaFiscalTotalServicoInfo.CodImpostoISS_nfts = Me.CodImpostoISS_nfts
 End If
             ' These are the IRRF deductible portion, the PIS and COFINS debit bases and
@@ -128,36 +114,24 @@ End If
             __notaFiscalTotalServicoInfo.ValISSRetido_nfts = Me.ValISSRetido_nfts
 ' The NumCimp columns are nullable Int columns, one per tax, and are guarded the
 ' same way as the CodImposto columns.
-If Me.IsColumnNull("NumCimpISS_nfts") Then
-	Me.SetColumnNull("NumCimpISS_nfts")
-Else
+If Not Me.IsColumnNull("NumCimpISS_nfts") Then
 	__notaFiscalTotalServicoInfo.NumCimpISS_nfts = Me.NumCimpISS_nfts
 End If
-If Me.IsColumnNull("NumCimpIRRF_nfts") Then
-	Me.SetColumnNull("NumCimpIRRF_nfts")
-Else
+If Not Me.IsColumnNull("NumCimpIRRF_nfts") Then
 	__notaFiscalTotalServicoInfo.NumCimpIRRF_nfts = Me.NumCimpIRRF_nfts
 End If
-If Me.IsColumnNull("NumCimpPIS_nfts") Then
-	Me.SetColumnNull("NumCimpPIS_nfts")
-Else
+If Not Me.IsColumnNull("NumCimpPIS_nfts") Then
 	__notaFiscalTotalServicoInfo.NumCimpPIS_nfts = Me.NumCimpPIS_nfts
 End If
-If Me.IsColumnNull("NumCimpCOFINS_nfts") Then
-	Me.SetColumnNull("NumCimpCOFINS_nfts")
-Else
+If Not Me.IsColumnNull("NumCimpCOFINS_nfts") Then
 	__notaFiscalTotalServicoInfo.NumCimpCOFINS_nfts = Me.NumCimpCOFINS_nfts
 End If
 ' This is the "CSLL" spelling. The matching CodImposto column and the parameters
 ' use "CSSL".
-If Me.IsColumnNull("NumCimpCSLL_nfts") Then
-	Me.SetColumnNull("NumCimpCSLL_nfts")
-Else
+If Not Me.IsColumnNull("NumCimpCSLL_nfts") Then
 	__notaFiscalTotalServicoInfo.NumCimpCSLL_nfts = Me.NumCimpCSLL_nfts
 End If
-If Me.IsColumnNull("NumCimpINSS_nfts") Then
-	Me.SetColumnNull("NumCimpINSS_nfts")
-Else
+If Not Me.IsColumnNull("NumCimpINSS_nfts") Then
 	__notaFiscalTotalServicoInfo.NumCimpINSS_nfts = Me.NumCimpINSS_nfts
 End If
 ' The CBS and IBS fields are copied without a null check. Their parameters take 15

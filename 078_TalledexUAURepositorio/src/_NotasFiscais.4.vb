@@ -348,208 +348,132 @@ Partial Public MustInherit Class _NotasFiscais
 				' A null column leaves the matching field of the transfer object unassigned, so it
 				' keeps its initial value. Callers cannot tell a null column from that initial
 				' value through the field alone.
-				If IsColumnNull("Status_nf") Then
-							SetColumnNull("Status_nf")
-				Else
+				If Not IsColumnNull("Status_nf") Then
 					.Status_nf = Status_nf
 				End If
-				If IsColumnNull("IESubst_nf") Then
-							SetColumnNull("IESubst_nf")
-				Else
+				If Not IsColumnNull("IESubst_nf") Then
 					.IESubst_nf = IESubst_nf
 				End If
-				If IsColumnNull("DataEmis_nf") Then
-							SetColumnNull("DataEmis_nf")
-				Else
+				If Not IsColumnNull("DataEmis_nf") Then
 					.DataEmis_nf = DataEmis_nf
 				End If
-				If IsColumnNull("DataSaiEnt_nf") Then
-							SetColumnNull("DataSaiEnt_nf")
-				Else
+				If Not IsColumnNull("DataSaiEnt_nf") Then
 					.DataSaiEnt_nf = DataSaiEnt_nf
 				End If
-				If IsColumnNull("CodPes_nf") Then
-							SetColumnNull("CodPes_nf")
-				Else
+				If Not IsColumnNull("CodPes_nf") Then
 					.CodPes_nf = CodPes_nf
 				End If
-				If IsColumnNull("PracaPgto_nf") Then
-							SetColumnNull("PracaPgto_nf")
-				Else
+				If Not IsColumnNull("PracaPgto_nf") Then
 					.PracaPgto_nf = PracaPgto_nf
 				End If
-				If IsColumnNull("UfPgto_nf") Then
-							SetColumnNull("UfPgto_nf")
-				Else
+				If Not IsColumnNull("UfPgto_nf") Then
 					.UfPgto_nf = UfPgto_nf
 				End If
-				If IsColumnNull("ValorTotNota_nf") Then
-							SetColumnNull("ValorTotNota_nf")
-				Else
+				If Not IsColumnNull("ValorTotNota_nf") Then
 					.ValorTotNota_nf = ValorTotNota_nf
 				End If
-				If IsColumnNull("Especie_nf") Then
-							SetColumnNull("Especie_nf")
-				Else
+				If Not IsColumnNull("Especie_nf") Then
 					.Especie_nf = Especie_nf
 				End If
-				If IsColumnNull("Usuario_nf") Then
-							SetColumnNull("Usuario_nf")
-				Else
+				If Not IsColumnNull("Usuario_nf") Then
 					.Usuario_nf = Usuario_nf
 				End If
-				If IsColumnNull("Obs_nf") Then
-							SetColumnNull("Obs_nf")
-				Else
+				If Not IsColumnNull("Obs_nf") Then
 					.Obs_nf = Obs_nf
 				End If
-				If IsColumnNull("CondPgto_nf") Then
-							SetColumnNull("CondPgto_nf")
-				Else
+				If Not IsColumnNull("CondPgto_nf") Then
 					.CondPgto_nf = CondPgto_nf
 				End If
-				If IsColumnNull("CodFisc_nf") Then
-							SetColumnNull("CodFisc_nf")
-				Else
+				If Not IsColumnNull("CodFisc_nf") Then
 					.CodFisc_nf = CodFisc_nf
 				End If
-				If IsColumnNull("CodServAux_nf") Then
-							SetColumnNull("CodServAux_nf")
-				Else
+				If Not IsColumnNull("CodServAux_nf") Then
 					.CodServAux_nf = CodServAux_nf
 				End If
-				If IsColumnNull("DataCad_nf") Then
-							SetColumnNull("DataCad_nf")
-				Else
+				If Not IsColumnNull("DataCad_nf") Then
 					.DataCad_nf = DataCad_nf
 				End If
 				' EmpresaEscr_nf, Num_nf and the other columns read here without an IsColumnNull
 				' test are copied as they stand.
 				.EmpresaEscr_nf = EmpresaEscr_nf
 				.Num_nf = Num_nf
-				If IsColumnNull("NumCid_nf") Then
-							SetColumnNull("NumCid_nf")
-				Else
+				If Not IsColumnNull("NumCid_nf") Then
 					.NumCid_nf = NumCid_nf
 				End If
-				If IsColumnNull("NumNfAux_nf") Then
-							SetColumnNull("NumNfAux_nf")
-				Else
+				If Not IsColumnNull("NumNfAux_nf") Then
 					.NumNfAux_nf = NumNfAux_nf
 				End If
-				If IsColumnNull("NfEletronica_nf") Then
-							SetColumnNull("NfEletronica_nf")
-				Else
+				If Not IsColumnNull("NfEletronica_nf") Then
 					.NfEletronica_nf = NfEletronica_nf
 				End If
 				.IndPag_nf = IndPag_nf
-				If IsColumnNull("CNAE_nf") Then
-							SetColumnNull("CNAE_nf")
-				Else
+				If Not IsColumnNull("CNAE_nf") Then
 					.CNAE_nf = CNAE_nf
 				End If
 				.RetiradaDif_nf = RetiradaDif_nf
 				.EntregaDif_nf = EntregaDif_nf
-				If IsColumnNull("EspecieAux_nf") Then
-							SetColumnNull("EspecieAux_nf")
-				Else
+				If Not IsColumnNull("EspecieAux_nf") Then
 					.EspecieAux_nf = EspecieAux_nf
 				End If
-				If IsColumnNull("SerieAux_nf") Then
-							SetColumnNull("SerieAux_nf")
-				Else
+				If Not IsColumnNull("SerieAux_nf") Then
 					.SerieAux_nf = SerieAux_nf
 				End If
-				If IsColumnNull("SituacaoAux_nf") Then
-							SetColumnNull("SituacaoAux_nf")
-				Else
+				If Not IsColumnNull("SituacaoAux_nf") Then
 					.SituacaoAux_nf = SituacaoAux_nf
 				End If
-				If IsColumnNull("NumFinalAux_nf") Then
-							SetColumnNull("NumFinalAux_nf")
-				Else
+				If Not IsColumnNull("NumFinalAux_nf") Then
 					.NumFinalAux_nf = NumFinalAux_nf
 				End If
-				If IsColumnNull("NumPagLivroAux_nf") Then
-							SetColumnNull("NumPagLivroAux_nf")
-				Else
+				If Not IsColumnNull("NumPagLivroAux_nf") Then
 					.NumPagLivroAux_nf = NumPagLivroAux_nf
 				End If
-				If IsColumnNull("ObejtoIsentoAux_nf") Then
-							SetColumnNull("ObejtoIsentoAux_nf")
-				Else
+				If Not IsColumnNull("ObejtoIsentoAux_nf") Then
 					.ObejtoIsentoAux_nf = ObejtoIsentoAux_nf
 				End If
-				If IsColumnNull("NumMnf_nf") Then
-							SetColumnNull("NumMnf_nf")
-				Else
+				If Not IsColumnNull("NumMnf_nf") Then
 					.NumMnf_nf = NumMnf_nf
 				End If
-				If IsColumnNull("NaturezaOperacaoAux_nf") Then
-							SetColumnNull("NaturezaOperacaoAux_nf")
-				Else
+				If Not IsColumnNull("NaturezaOperacaoAux_nf") Then
 					.NaturezaOperacaoAux_nf = NaturezaOperacaoAux_nf
 				End If
-				If IsColumnNull("NumRPS_nf") Then
-							SetColumnNull("NumRPS_nf")
-				Else
+				If Not IsColumnNull("NumRPS_nf") Then
 					.NumRPS_nf = NumRPS_nf
 				End If
 				.Estrangeiro_nf = Estrangeiro_nf
 				.SPEDPisCofins_nf = SPEDPisCofins_nf
-				If IsColumnNull("NumNfle_nf") Then
-							SetColumnNull("NumNfle_nf")
-				Else
+				If Not IsColumnNull("NumNfle_nf") Then
 					.NumNfle_nf = NumNfle_nf
 				End If
 				.IncidenciaTributaria_nf = IncidenciaTributaria_nf
-				If IsColumnNull("NumRPSPrefeitura_nf") Then
-							SetColumnNull("NumRPSPrefeitura_nf")
-				Else
+				If Not IsColumnNull("NumRPSPrefeitura_nf") Then
 					.NumRPSPrefeitura_nf = NumRPSPrefeitura_nf
 				End If
-				If IsColumnNull("NumCsf_nf") Then
-							SetColumnNull("NumCsf_nf")
-				Else
+				If Not IsColumnNull("NumCsf_nf") Then
 					.NumCsf_nf = NumCsf_nf
 				End If
 				.EnviarSPEDReinf_nf = EnviarSPEDReinf_nf
-				If IsColumnNull("CodigoTtsr_nf") Then
-							SetColumnNull("CodigoTtsr_nf")
-				Else
+				If Not IsColumnNull("CodigoTtsr_nf") Then
 					.CodigoTtsr_nf = CodigoTtsr_nf
 				End If
-				If IsColumnNull("Obra_nf") Then
-							SetColumnNull("Obra_nf")
-				Else
+				If Not IsColumnNull("Obra_nf") Then
 					.Obra_nf = Obra_nf
 				End If
 				.MeioPagamento_nf = MeioPagamento_nf
 				.TipoContribuinteICMS_nf = TipoContribuinteICMS_nf
 				.ConsumidorFinal_nf = ConsumidorFinal_nf
-				If IsColumnNull("DescrMeioPagamento_nf") Then
-							SetColumnNull("DescrMeioPagamento_nf")
-				Else
+				If Not IsColumnNull("DescrMeioPagamento_nf") Then
 					.DescrMeioPagamento_nf = DescrMeioPagamento_nf
 				End If
-				If IsColumnNull("Origem_nf") Then
-							SetColumnNull("Origem_nf")
-				Else
+				If Not IsColumnNull("Origem_nf") Then
 					.Origem_nf = Origem_nf
 				End If
-				If IsColumnNull("CodigoNbs_nf") Then
-							SetColumnNull("CodigoNbs_nf")
-				Else
+				If Not IsColumnNull("CodigoNbs_nf") Then
 					.CodigoNbs_nf = CodigoNbs_nf
 				End If
-				If IsColumnNull("CodigoTctn_nf") Then
-							SetColumnNull("CodigoTctn_nf")
-				Else
+				If Not IsColumnNull("CodigoTctn_nf") Then
 					.CodigoTctn_nf = CodigoTctn_nf
 				End If
-				If IsColumnNull("CodPesIntermediario_nf") Then
-							SetColumnNull("CodPesIntermediario_nf")
-				Else
+				If Not IsColumnNull("CodPesIntermediario_nf") Then
 					.CodPesIntermediario_nf = CodPesIntermediario_nf
 				End If
 			End If

@@ -27,62 +27,40 @@ Partial Public MustInherit Class _NotasFiscaisEnt
             entityInfo.CodPes_nfe = Me.CodPes_nfe
             entityInfo.Especie_nfe = Me.Especie_nfe
             ' Every nullable column below follows this pattern. When the column is null, the info
-            ' field is not assigned and keeps its initial value, and SetColumnNull is called on
-            ' this entity with the same name. Otherwise the value is copied. A new nullable column
-            ' needs the same block, and its name string must match the column name exactly.
-            If (Me.IsColumnNull("NumNfAux_nfe")) Then
-                Me.SetColumnNull("NumNfAux_nfe")
-            Else
+            ' field is not assigned and keeps its initial value. Otherwise the value is copied. A
+            ' new nullable column needs the same block, and its name string must match the column
+            ' name exactly.
+            If Not Me.IsColumnNull("NumNfAux_nfe") Then
                 entityInfo.NumNfAux_nfe = Me.NumNfAux_nfe
             End If
-            If (Me.IsColumnNull("Usuario_nfe")) Then
-                Me.SetColumnNull("Usuario_nfe")
-            Else
+            If Not Me.IsColumnNull("Usuario_nfe") Then
                 entityInfo.Usuario_nfe = Me.Usuario_nfe
             End If
-            If (Me.IsColumnNull("Tipo_nfe")) Then
-                Me.SetColumnNull("Tipo_nfe")
-            Else
+            If Not Me.IsColumnNull("Tipo_nfe") Then
                 entityInfo.Tipo_nfe = Me.Tipo_nfe
             End If
-            If (Me.IsColumnNull("IESubst_nfe")) Then
-                Me.SetColumnNull("IESubst_nfe")
-            Else
+            If Not Me.IsColumnNull("IESubst_nfe") Then
                 entityInfo.IESubst_nfe = Me.IESubst_nfe
             End If
-            If (Me.IsColumnNull("DataEmis_nfe")) Then
-                Me.SetColumnNull("DataEmis_nfe")
-            Else
+            If Not Me.IsColumnNull("DataEmis_nfe") Then
                 entityInfo.DataEmis_nfe = Me.DataEmis_nfe
             End If
-            If (Me.IsColumnNull("DataSaiEnt_nfe")) Then
-                Me.SetColumnNull("DataSaiEnt_nfe")
-            Else
+            If Not Me.IsColumnNull("DataSaiEnt_nfe") Then
                 entityInfo.DataSaiEnt_nfe = Me.DataSaiEnt_nfe
             End If
-            If (Me.IsColumnNull("PracaPgto_nfe")) Then
-                Me.SetColumnNull("PracaPgto_nfe")
-            Else
+            If Not Me.IsColumnNull("PracaPgto_nfe") Then
                 entityInfo.PracaPgto_nfe = Me.PracaPgto_nfe
             End If
-            If (Me.IsColumnNull("UfPgto_nfe")) Then
-                Me.SetColumnNull("UfPgto_nfe")
-            Else
+            If Not Me.IsColumnNull("UfPgto_nfe") Then
                 entityInfo.UfPgto_nfe = Me.UfPgto_nfe
             End If
-            If (Me.IsColumnNull("ValorTotNota_nfe")) Then
-                Me.SetColumnNull("ValorTotNota_nfe")
-            Else
+            If Not Me.IsColumnNull("ValorTotNota_nfe") Then
                 entityInfo.ValorTotNota_nfe = Me.ValorTotNota_nfe
             End If
-            If (Me.IsColumnNull("UFNf_nfe")) Then
-                Me.SetColumnNull("UFNf_nfe")
-            Else
+            If Not Me.IsColumnNull("UFNf_nfe") Then
                 entityInfo.UFNf_nfe = Me.UFNf_nfe
             End If
-            If (Me.IsColumnNull("Obs_nfe")) Then
-                Me.SetColumnNull("Obs_nfe")
-            Else
+            If Not Me.IsColumnNull("Obs_nfe") Then
                 entityInfo.Obs_nfe = Me.Obs_nfe
             End If
             ' The other unconditional reads are Status_nfe, DataCad_nfe, EmpresaEscr_nfe, Num_nfe,
@@ -91,196 +69,124 @@ Partial Public MustInherit Class _NotasFiscaisEnt
             ' ValorPremioREINF_nfe. If one of these columns becomes nullable, it has to be moved
             ' into the IsColumnNull pattern.
             entityInfo.Status_nfe = Me.Status_nfe
-            If (Me.IsColumnNull("CodServAux_nfe")) Then
-                Me.SetColumnNull("CodServAux_nfe")
-            Else
+            If Not Me.IsColumnNull("CodServAux_nfe") Then
                 entityInfo.CodServAux_nfe = Me.CodServAux_nfe
             End If
             entityInfo.DataCad_nfe = Me.DataCad_nfe
-            If (Me.IsColumnNull("UsrCadStatus_nfe")) Then
-                Me.SetColumnNull("UsrCadStatus_nfe")
-            Else
+            If Not Me.IsColumnNull("UsrCadStatus_nfe") Then
                 entityInfo.UsrCadStatus_nfe = Me.UsrCadStatus_nfe
             End If
-            If (Me.IsColumnNull("DataCadStatus_nfe")) Then
-                Me.SetColumnNull("DataCadStatus_nfe")
-            Else
+            If Not Me.IsColumnNull("DataCadStatus_nfe") Then
                 entityInfo.DataCadStatus_nfe = Me.DataCadStatus_nfe
             End If
             entityInfo.EmpresaEscr_nfe = Me.EmpresaEscr_nfe
             entityInfo.Num_nfe = Me.Num_nfe
-            If (Me.IsColumnNull("EspecieAux_nfe")) Then
-                Me.SetColumnNull("EspecieAux_nfe")
-            Else
+            If Not Me.IsColumnNull("EspecieAux_nfe") Then
                 entityInfo.EspecieAux_nfe = Me.EspecieAux_nfe
             End If
-            If (Me.IsColumnNull("SerieAux_nfe")) Then
-                Me.SetColumnNull("SerieAux_nfe")
-            Else
+            If Not Me.IsColumnNull("SerieAux_nfe") Then
                 entityInfo.SerieAux_nfe = Me.SerieAux_nfe
             End If
-            If (Me.IsColumnNull("NumMnf_nfe")) Then
-                Me.SetColumnNull("NumMnf_nfe")
-            Else
+            If Not Me.IsColumnNull("NumMnf_nfe") Then
                 entityInfo.NumMnf_nfe = Me.NumMnf_nfe
             End If
             entityInfo.NfEletronica_nfe = Me.NfEletronica_nfe
-            If (Me.IsColumnNull("NaturezaOperacaoAux_nfe")) Then
-                Me.SetColumnNull("NaturezaOperacaoAux_nfe")
-            Else
+            If Not Me.IsColumnNull("NaturezaOperacaoAux_nfe") Then
                 entityInfo.NaturezaOperacaoAux_nfe = Me.NaturezaOperacaoAux_nfe
             End If
             entityInfo.OptanteSimplesNacional_nfe = Me.OptanteSimplesNacional_nfe
             entityInfo.SPEDPisCofins_nfe = Me.SPEDPisCofins_nfe
-            If (Me.IsColumnNull("ObraRelAdm_nfe")) Then
-                Me.SetColumnNull("ObraRelAdm_nfe")
-            Else
+            If Not Me.IsColumnNull("ObraRelAdm_nfe") Then
                 entityInfo.ObraRelAdm_nfe = Me.ObraRelAdm_nfe
             End If
-            If (Me.IsColumnNull("NumRelAdm_nfe")) Then
-                Me.SetColumnNull("NumRelAdm_nfe")
-            Else
+            If Not Me.IsColumnNull("NumRelAdm_nfe") Then
                 entityInfo.NumRelAdm_nfe = Me.NumRelAdm_nfe
             End If
-            If (Me.IsColumnNull("ChaveNFe_nfe")) Then
-                Me.SetColumnNull("ChaveNFe_nfe")
-            Else
+            If Not Me.IsColumnNull("ChaveNFe_nfe") Then
                 entityInfo.ChaveNFe_nfe = Me.ChaveNFe_nfe
             End If
-            If (Me.IsColumnNull("NumCid_nfe")) Then
-                Me.SetColumnNull("NumCid_nfe")
-            Else
+            If Not Me.IsColumnNull("NumCid_nfe") Then
                 entityInfo.NumCid_nfe = Me.NumCid_nfe
             End If
-            If (Me.IsColumnNull("ClasseConsumo_nfe")) Then
-                Me.SetColumnNull("ClasseConsumo_nfe")
-            Else
+            If Not Me.IsColumnNull("ClasseConsumo_nfe") Then
                 entityInfo.ClasseConsumo_nfe = Me.ClasseConsumo_nfe
             End If
-            If (Me.IsColumnNull("TipoLigacao_nfe")) Then
-                Me.SetColumnNull("TipoLigacao_nfe")
-            Else
+            If Not Me.IsColumnNull("TipoLigacao_nfe") Then
                 entityInfo.TipoLigacao_nfe = Me.TipoLigacao_nfe
             End If
-            If (Me.IsColumnNull("GrupoTensao_nfe")) Then
-                Me.SetColumnNull("GrupoTensao_nfe")
-            Else
+            If Not Me.IsColumnNull("GrupoTensao_nfe") Then
                 entityInfo.GrupoTensao_nfe = Me.GrupoTensao_nfe
             End If
-            If (Me.IsColumnNull("TipoAssinante_nfe")) Then
-                Me.SetColumnNull("TipoAssinante_nfe")
-            Else
+            If Not Me.IsColumnNull("TipoAssinante_nfe") Then
                 entityInfo.TipoAssinante_nfe = Me.TipoAssinante_nfe
             End If
-            If (Me.IsColumnNull("Anexos_nfe")) Then
-                Me.SetColumnNull("Anexos_nfe")
-            Else
+            If Not Me.IsColumnNull("Anexos_nfe") Then
                 entityInfo.Anexos_nfe = Me.Anexos_nfe
             End If
             entityInfo.NFePropria_nfe = Me.NFePropria_nfe
-            If (Me.IsColumnNull("NumNfle_nfe")) Then
-                Me.SetColumnNull("NumNfle_nfe")
-            Else
+            If Not Me.IsColumnNull("NumNfle_nfe") Then
                 entityInfo.NumNfle_nfe = Me.NumNfle_nfe
             End If
-            If (Me.IsColumnNull("CodFisc_nfe")) Then
-                Me.SetColumnNull("CodFisc_nfe")
-            Else
+            If Not Me.IsColumnNull("CodFisc_nfe") Then
                 entityInfo.CodFisc_nfe = Me.CodFisc_nfe
             End If
-            If (Me.IsColumnNull("NumCsf_nfe")) Then
-                Me.SetColumnNull("NumCsf_nfe")
-            Else
+            If Not Me.IsColumnNull("NumCsf_nfe") Then
                 entityInfo.NumCsf_nfe = Me.NumCsf_nfe
             End If
-            If (Me.IsColumnNull("NumApd_nfe")) Then
-                Me.SetColumnNull("NumApd_nfe")
-            Else
+            If Not Me.IsColumnNull("NumApd_nfe") Then
                 entityInfo.NumApd_nfe = Me.NumApd_nfe
             End If
-            If (Me.IsColumnNull("EnviarSPEDReinf_nfe")) Then
-                Me.SetColumnNull("EnviarSPEDReinf_nfe")
-            Else
+            If Not Me.IsColumnNull("EnviarSPEDReinf_nfe") Then
                 entityInfo.EnviarSPEDReinf_nfe = Me.EnviarSPEDReinf_nfe
             End If
-            If (Me.IsColumnNull("CodigoTtsr_nfe")) Then
-                Me.SetColumnNull("CodigoTtsr_nfe")
-            Else
+            If Not Me.IsColumnNull("CodigoTtsr_nfe") Then
                 entityInfo.CodigoTtsr_nfe = Me.CodigoTtsr_nfe
             End If
-            If (Me.IsColumnNull("Obra_nfe")) Then
-                Me.SetColumnNull("Obra_nfe")
-            Else
+            If Not Me.IsColumnNull("Obra_nfe") Then
                 entityInfo.Obra_nfe = Me.Obra_nfe
             End If
             entityInfo.TipoContribuinteICMS_nfe = Me.TipoContribuinteICMS_nfe
-            If (Me.IsColumnNull("CodTributacaoMunicipio_nfe")) Then
-                Me.SetColumnNull("CodTributacaoMunicipio_nfe")
-            Else
+            If Not Me.IsColumnNull("CodTributacaoMunicipio_nfe") Then
                 entityInfo.CodTributacaoMunicipio_nfe = Me.CodTributacaoMunicipio_nfe
             End If
-            If (Me.IsColumnNull("CEIObra_nfe")) Then
-                Me.SetColumnNull("CEIObra_nfe")
-            Else
+            If Not Me.IsColumnNull("CEIObra_nfe") Then
                 entityInfo.CEIObra_nfe = Me.CEIObra_nfe
             End If
-            If (Me.IsColumnNull("Origem_nfe")) Then
-                Me.SetColumnNull("Origem_nfe")
-            Else
+            If Not Me.IsColumnNull("Origem_nfe") Then
                 entityInfo.Origem_nfe = Me.Origem_nfe
             End If
             entityInfo.RatearImpostosRetidos_nfe = Me.RatearImpostosRetidos_nfe
-            If (Me.IsColumnNull("CodigoTnrr_nfe")) Then
-                Me.SetColumnNull("CodigoTnrr_nfe")
-            Else
+            If Not Me.IsColumnNull("CodigoTnrr_nfe") Then
                 entityInfo.CodigoTnrr_nfe = Me.CodigoTnrr_nfe
             End If
             entityInfo.PgtoPremiacaoREINF_nfe = Me.PgtoPremiacaoREINF_nfe
-            If (Me.IsColumnNull("DataSorteioREINF_nfe")) Then
-                Me.SetColumnNull("DataSorteioREINF_nfe")
-            Else
+            If Not Me.IsColumnNull("DataSorteioREINF_nfe") Then
                 entityInfo.DataSorteioREINF_nfe = Me.DataSorteioREINF_nfe
             End If
             ' This is read directly, although DataSorteioREINF_nfe just above is null-checked.
             entityInfo.ValorPremioREINF_nfe = Me.ValorPremioREINF_nfe
-            If (Me.IsColumnNull("CodigoNbs_nfe")) Then
-                Me.SetColumnNull("CodigoNbs_nfe")
-            Else
+            If Not Me.IsColumnNull("CodigoNbs_nfe") Then
                 entityInfo.CodigoNbs_nfe = Me.CodigoNbs_nfe
             End If
-            If (Me.IsColumnNull("FinalidadeNFe_nfe")) Then
-                Me.SetColumnNull("FinalidadeNFe_nfe")
-            Else
+            If Not Me.IsColumnNull("FinalidadeNFe_nfe") Then
                 entityInfo.FinalidadeNFe_nfe = Me.FinalidadeNFe_nfe
             End If
-            If (Me.IsColumnNull("TipoDebito_nfe")) Then
-                Me.SetColumnNull("TipoDebito_nfe")
-            Else
+            If Not Me.IsColumnNull("TipoDebito_nfe") Then
                 entityInfo.TipoDebito_nfe = Me.TipoDebito_nfe
             End If
-            If (Me.IsColumnNull("TipoCredito_nfe")) Then
-                Me.SetColumnNull("TipoCredito_nfe")
-            Else
+            If Not Me.IsColumnNull("TipoCredito_nfe") Then
                 entityInfo.TipoCredito_nfe = Me.TipoCredito_nfe
             End If
-            If (Me.IsColumnNull("STCBS_nfe")) Then
-                Me.SetColumnNull("STCBS_nfe")
-            Else
+            If Not Me.IsColumnNull("STCBS_nfe") Then
                 entityInfo.STCBS_nfe = Me.STCBS_nfe
             End If
-            If (Me.IsColumnNull("NumSTCBS_nfe")) Then
-                Me.SetColumnNull("NumSTCBS_nfe")
-            Else
+            If Not Me.IsColumnNull("NumSTCBS_nfe") Then
                 entityInfo.NumSTCBS_nfe = Me.NumSTCBS_nfe
             End If
-            If (Me.IsColumnNull("ClassTribCBS_nfe")) Then
-                Me.SetColumnNull("ClassTribCBS_nfe")
-            Else
+            If Not Me.IsColumnNull("ClassTribCBS_nfe") Then
                 entityInfo.ClassTribCBS_nfe = Me.ClassTribCBS_nfe
             End If
-            If (Me.IsColumnNull("NumCTCBS_nfe")) Then
-                Me.SetColumnNull("NumCTCBS_nfe")
-            Else
+            If Not Me.IsColumnNull("NumCTCBS_nfe") Then
                 entityInfo.NumCTCBS_nfe = Me.NumCTCBS_nfe
             End If
         End If

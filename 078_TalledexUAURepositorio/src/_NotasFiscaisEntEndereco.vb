@@ -1955,44 +1955,28 @@ Public MustInherit Class _NotasFiscaisEntEndereco
             objInfo.Tipo_nfee = Tipo_nfee
             ' NULL columns are left unassigned on objInfo, and only non-NULL values are
             ' copied.
-            If Me.IsColumnNull("NumBrrLogBrr_nfee") Then
-                MyBase.SetColumnNull("NumBrrLogBrr_nfee")
-            Else
+            If Not Me.IsColumnNull("NumBrrLogBrr_nfee") Then
                 objInfo.NumBrrLogBrr_nfee = NumBrrLogBrr_nfee
             End If
-            If Me.IsColumnNull("NumLogrLogBrr_nfee") Then
-                MyBase.SetColumnNull("NumLogrLogBrr_nfee")
-            Else
+            If Not Me.IsColumnNull("NumLogrLogBrr_nfee") Then
                 objInfo.NumLogrLogBrr_nfee = NumLogrLogBrr_nfee
             End If
-            If Me.IsColumnNull("NumEnd_nfee") Then
-                MyBase.SetColumnNull("NumEnd_nfee")
-            Else
+            If Not Me.IsColumnNull("NumEnd_nfee") Then
                 objInfo.NumEnd_nfee = NumEnd_nfee
             End If
-            If Me.IsColumnNull("Compl_nfee") Then
-                MyBase.SetColumnNull("Compl_nfee")
-            Else
+            If Not Me.IsColumnNull("Compl_nfee") Then
                 objInfo.Compl_nfee = Compl_nfee
             End If
-            If Me.IsColumnNull("CNPJ_Nfee") Then
-                MyBase.SetColumnNull("CNPJ_Nfee")
-            Else
+            If Not Me.IsColumnNull("CNPJ_Nfee") Then
                 objInfo.CNPJ_Nfee = CNPJ_Nfee
             End If
-            If Me.IsColumnNull("InscrEst_Nfee") Then
-                MyBase.SetColumnNull("InscrEst_Nfee")
-            Else
+            If Not Me.IsColumnNull("InscrEst_Nfee") Then
                 objInfo.InscrEst_Nfee = InscrEst_Nfee
             End If
-            If Me.IsColumnNull("InscrMunic_Nfee") Then
-                MyBase.SetColumnNull("InscrMunic_Nfee")
-            Else
+            If Not Me.IsColumnNull("InscrMunic_Nfee") Then
                 objInfo.InscrMunic_Nfee = InscrMunic_Nfee
             End If
-            If Me.IsColumnNull("TipoPes_Nfee") Then
-                MyBase.SetColumnNull("TipoPes_Nfee")
-            Else
+            If Not Me.IsColumnNull("TipoPes_Nfee") Then
                 objInfo.TipoPes_Nfee = TipoPes_Nfee
             End If
         End If

@@ -1261,8 +1261,6 @@ Public MustInherit Class _NotasFiscaisEntObsLanc
 			' A null description is left unset in the returned info.
 			If Not MyBase.IsColumnNull("DescrCompl_nfeol") Then
 				objNotasFiscaisEntObsLancInfo.DescrCompl_nfeol = Me.DescrCompl_nfeol
-			Else
-				MyBase.SetColumnNull("DescrCompl_nfeol")
 			End If
 		End If
 

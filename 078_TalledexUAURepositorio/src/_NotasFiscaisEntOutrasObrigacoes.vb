@@ -1816,10 +1816,7 @@ Public MustInherit Class _NotasFiscaisEntOutrasObrigacoes
             objNotasFiscaisEntOutrasObrigacoesInfo.Num_nfeob = Me.Num_nfeob
             objNotasFiscaisEntOutrasObrigacoesInfo.CodigoTaai_nfeob = Me.CodigoTaai_nfeob
             ' When DescrCompl_nfeob is null, the Info's property is not assigned.
-            If (Me.IsColumnNull(ColumnNames.DescrCompl_nfeob)) Then
-
-                Me.SetColumnNull(ColumnNames.DescrCompl_nfeob)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DescrCompl_nfeob) Then
                 objNotasFiscaisEntOutrasObrigacoesInfo.DescrCompl_nfeob = Me.DescrCompl_nfeob
             End If
             objNotasFiscaisEntOutrasObrigacoesInfo.PorcICMS_nfeob = Me.PorcICMS_nfeob

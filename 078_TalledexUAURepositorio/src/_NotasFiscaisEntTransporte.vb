@@ -1896,63 +1896,43 @@ End Sub
         objInfo.NumNfe_nfet = Me.NumNfe_nfet
 
         ' A NULL column is not assigned on objInfo. Only columns that hold a value are copied.
-        If MyBase.IsColumnNull("Frete_nfet") Then
-            MyBase.SetColumnNull("Frete_nfet")
-        Else
+        If Not MyBase.IsColumnNull("Frete_nfet") Then
             objInfo.Frete_nfet = Me.Frete_nfet
         End If
 
-        If MyBase.IsColumnNull("Placa_nfet") Then
-            MyBase.SetColumnNull("Placa_nfet")
-        Else
+        If Not MyBase.IsColumnNull("Placa_nfet") Then
             objInfo.Placa_nfet = Me.Placa_nfet
         End If
 
-        If MyBase.IsColumnNull("UfPlaca_nfet") Then
-            MyBase.SetColumnNull("UfPlaca_nfet")
-        Else
+        If Not MyBase.IsColumnNull("UfPlaca_nfet") Then
             objInfo.UfPlaca_nfet = Me.UfPlaca_nfet
         End If
 
-        If MyBase.IsColumnNull("Qtde_nfet") Then
-            MyBase.SetColumnNull("Qtde_nfet")
-        Else
+        If Not MyBase.IsColumnNull("Qtde_nfet") Then
             objInfo.Qtde_nfet = Me.Qtde_nfet
         End If
 
-        If MyBase.IsColumnNull("Especie_nfet") Then
-            MyBase.SetColumnNull("Especie_nfet")
-        Else
+        If Not MyBase.IsColumnNull("Especie_nfet") Then
             objInfo.Especie_nfet = Me.Especie_nfet
         End If
 
-        If MyBase.IsColumnNull("Marca_nfet") Then
-            MyBase.SetColumnNull("Marca_nfet")
-        Else
+        If Not MyBase.IsColumnNull("Marca_nfet") Then
             objInfo.Marca_nfet = Me.Marca_nfet
         End If
 
-        If MyBase.IsColumnNull("Numero_nfet") Then
-            MyBase.SetColumnNull("Numero_nfet")
-        Else
+        If Not MyBase.IsColumnNull("Numero_nfet") Then
             objInfo.Numero_nfet = Me.Numero_nfet
         End If
 
-        If MyBase.IsColumnNull("PesoBruto_nfet") Then
-            MyBase.SetColumnNull("PesoBruto_nfet")
-        Else
+        If Not MyBase.IsColumnNull("PesoBruto_nfet") Then
             objInfo.PesoBruto_nfet = Me.PesoBruto_nfet
         End If
 
-        If MyBase.IsColumnNull("PesoLiquido_nfet") Then
-            MyBase.SetColumnNull("PesoLiquido_nfet")
-        Else
+        If Not MyBase.IsColumnNull("PesoLiquido_nfet") Then
             objInfo.PesoLiquido_nfet = Me.PesoLiquido_nfet
         End If
 
-        If MyBase.IsColumnNull("CodPes_nfet") Then
-            MyBase.SetColumnNull("CodPes_nfet")
-        Else
+        If Not MyBase.IsColumnNull("CodPes_nfet") Then
             objInfo.CodPes_nfet = Me.CodPes_nfet
         End If
 

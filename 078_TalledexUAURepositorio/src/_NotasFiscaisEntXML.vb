@@ -2208,9 +2208,7 @@ End Class
 			objNotasFiscaisEntXMLInfo.CNPJEmitente_nfe = Me.CNPJEmitente_nfe
 			objNotasFiscaisEntXMLInfo.CNPJDestinatario_nfe = Me.CNPJDestinatario_nfe
   			' When CodigoServico_nfe is null it is left unset on the info object.
-  			If Me.IsColumnNull("CodigoServico_nfe") Then
-				Me.setColumnNull("CodigoServico_nfe")  
-               Else
+  			If Not Me.IsColumnNull("CodigoServico_nfe") Then
 			    objNotasFiscaisEntXMLInfo.CodigoServico_nfe = Me.CodigoServico_nfe
                End If
 			objNotasFiscaisEntXMLInfo.OptanteSimplesNacional_nfe = Me.OptanteSimplesNacional_nfe

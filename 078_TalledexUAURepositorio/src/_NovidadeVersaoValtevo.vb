@@ -1312,37 +1312,24 @@ End Function
                objInfo.NumTarefa_nva = NumTarefa_nva
                objInfo.DataNovidade_nva = DataNovidade_nva
                objInfo.DescricaoNovidade_nva = DescricaoNovidade_nva
-               ' For a null link column the info field is not assigned and keeps its default. The
-               ' SetColumnNull call applies to this row, whose column is already null.
-               If Me.IsColumnNull("LinkEventoNovidade_nva") Then
-                   Me.SetColumnNull("LinkEventoNovidade_nva")
-               Else
+               ' For a null link column the info field is not assigned and keeps its default.
+               If Not Me.IsColumnNull("LinkEventoNovidade_nva") Then
                    objInfo.LinkEventoNovidade_nva = LinkEventoNovidade_nva
                End If
-               If Me.IsColumnNull("LinkVirtUAUNovidade_nva") Then
-                   Me.SetColumnNull("LinkVirtUAUNovidade_nva")
-               Else
+               If Not Me.IsColumnNull("LinkVirtUAUNovidade_nva") Then
                    objInfo.LinkVirtUAUNovidade_nva = LinkVirtUAUNovidade_nva
                End If
-               If Me.IsColumnNull("LinkVirtUAU_nva") Then
-                   Me.SetColumnNull("LinkVirtUAU_nva")
-               Else
+               If Not Me.IsColumnNull("LinkVirtUAU_nva") Then
                    objInfo.LinkVirtUAU_nva = LinkVirtUAU_nva
                End If
-               If Me.IsColumnNull("LinkEAD_nva") Then
-                   Me.SetColumnNull("LinkEAD_nva")
-               Else
+               If Not Me.IsColumnNull("LinkEAD_nva") Then
                    objInfo.LinkEAD_nva = LinkEAD_nva
                End If
                objInfo.FrmNovidade_nva = FrmNovidade_nva
-               If Me.IsColumnNull("LinkNovidade_nva") Then
-                   Me.SetColumnNull("LinkNovidade_nva")
-               Else
+               If Not Me.IsColumnNull("LinkNovidade_nva") Then
                    objInfo.LinkNovidade_nva = LinkNovidade_nva
                End If
-               If Me.IsColumnNull("LinkNovidadeLancada_nva") Then
-                   Me.SetColumnNull("LinkNovidadeLancada_nva")
-               Else
+               If Not Me.IsColumnNull("LinkNovidadeLancada_nva") Then
                    objInfo.LinkNovidadeLancada_nva = LinkNovidadeLancada_nva
                End If
            End If

@@ -1411,15 +1411,11 @@ End Sub 'Fim de ValidaDadosNotNull
 		objInfo.NumTarefa_NvV = Me.NumTarefa_NvV
 		' A NULL optional column is left unset on the info object instead of being read
 		' through the typed getter.
-		If MyBase.IsColumnNull(ColumnNames.DescrTarefa_NvV) Then
-			MyBase.SetColumnNull(ColumnNames.DescrTarefa_NvV)
-		Else
+		If Not MyBase.IsColumnNull(ColumnNames.DescrTarefa_NvV) Then
 			objInfo.DescrTarefa_NvV = Me.DescrTarefa_NvV
 		End If
 		objInfo.TarefaCritica_NvV = Me.TarefaCritica_NvV
-		If MyBase.IsColumnNull(ColumnNames.CodFrm_NvV) Then
-			MyBase.SetColumnNull(ColumnNames.CodFrm_NvV)
-		Else
+		If Not MyBase.IsColumnNull(ColumnNames.CodFrm_NvV) Then
 			objInfo.CodFrm_NvV = Me.CodFrm_NvV
 		End If
 		Return objInfo

@@ -400,9 +400,7 @@ Public MustInherit Class _NumControl
 			objNumControlInfo.Chave_Nc =  Me.Chave_Nc
 			
 			' A NULL UltimoNum_Nc is not copied, so the returned object leaves that field unset.
-			If Me.IsColumnNull("UltimoNum_Nc") Then
-				Me.SetColumnNull("UltimoNum_Nc")
-			Else
+			If Not Me.IsColumnNull("UltimoNum_Nc") Then
 				objNumControlInfo.UltimoNum_Nc =  Me.UltimoNum_Nc
 			End If
 			

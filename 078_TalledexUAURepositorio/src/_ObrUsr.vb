@@ -557,14 +557,10 @@ Public MustInherit Class _ObrUsr
             info.Quem_uo = Me.Quem_uo
             ' For a null column the matching info field is not assigned and keeps its initial
             ' value.
-            If MyBase.IsColumnNull("Anexos_uo") Then
-                MyBase.SetColumnNull("Anexos_uo")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_uo") Then
                 info.Anexos_uo = Me.Anexos_uo
             End If
-            If MyBase.IsColumnNull("DataAlt_Uo") Then
-                MyBase.SetColumnNull("DataAlt_Uo")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_Uo") Then
                 info.DataAlt_Uo = Me.DataAlt_Uo
             End If
         End If

@@ -1387,9 +1387,7 @@ Public MustInherit Class _ObrUsrPerm
             objObrUsrPerm.Nivel_po = Me.Nivel_po
             objObrUsrPerm.Quem_po = Me.Quem_po
             ' When DataAlt_Po is null, objObrUsrPerm.DataAlt_Po is not assigned.
-            If IsColumnNull(ColumnNames.DataAlt_Po) Then
-                Me.SetColumnNull(ColumnNames.DataAlt_Po)
-            Else
+            If Not IsColumnNull(ColumnNames.DataAlt_Po) Then
                 objObrUsrPerm.DataAlt_Po = Me.DataAlt_Po
             End If
 

@@ -1500,57 +1500,36 @@ Public MustInherit Class _ObraAprovacoes
             ' The key columns are always copied when there is a current row.
             objObraAprovacoesInfo.Empresa_oa = Empresa_oa
             objObraAprovacoesInfo.Obra_oa = Obra_oa
-            ' For a null column the info field is not assigned, and SetColumnNull acts on this
-            ' entity's own column, not on the info object. The nine blocks below behave the
+            ' For a null column the info field is not assigned. The nine blocks below behave the
             ' same way.
-            If IsColumnNull(ColumnNames.NumAprovItemPedido_oa) Then
-                SetColumnNull(ColumnNames.NumAprovItemPedido_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovItemPedido_oa) Then
                 objObraAprovacoesInfo.NumAprovItemPedido_oa = NumAprovItemPedido_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovSimulacao_oa) Then
-                SetColumnNull(ColumnNames.NumAprovSimulacao_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovSimulacao_oa) Then
                 objObraAprovacoesInfo.NumAprovSimulacao_oa = NumAprovSimulacao_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovContrato_oa) Then
-                SetColumnNull(ColumnNames.NumAprovContrato_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovContrato_oa) Then
                 objObraAprovacoesInfo.NumAprovContrato_oa = NumAprovContrato_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovMedicao_oa) Then
-                SetColumnNull(ColumnNames.NumAprovMedicao_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovMedicao_oa) Then
                 objObraAprovacoesInfo.NumAprovMedicao_oa = NumAprovMedicao_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovSolicitacaoPlan_oa) Then
-                SetColumnNull(ColumnNames.NumAprovSolicitacaoPlan_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovSolicitacaoPlan_oa) Then
                 objObraAprovacoesInfo.NumAprovSolicitacaoPlan_oa = NumAprovSolicitacaoPlan_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovAcordoCorporativo_oa) Then
-                SetColumnNull(ColumnNames.NumAprovAcordoCorporativo_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovAcordoCorporativo_oa) Then
                 objObraAprovacoesInfo.NumAprovAcordoCorporativo_oa = NumAprovAcordoCorporativo_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovItemExtrapolado_oa) Then
-                SetColumnNull(ColumnNames.NumAprovItemExtrapolado_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovItemExtrapolado_oa) Then
                 objObraAprovacoesInfo.NumAprovItemExtrapolado_oa = NumAprovItemExtrapolado_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovItemReqCompra_oa) Then
-                SetColumnNull(ColumnNames.NumAprovItemReqCompra_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovItemReqCompra_oa) Then
                 objObraAprovacoesInfo.NumAprovItemReqCompra_oa = NumAprovItemReqCompra_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovFechaCompra_oa) Then
-                SetColumnNull(ColumnNames.NumAprovFechaCompra_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovFechaCompra_oa) Then
                 objObraAprovacoesInfo.NumAprovFechaCompra_oa = NumAprovFechaCompra_oa
             End If
-            If IsColumnNull(ColumnNames.NumAprovFaturamentoDireto_oa) Then
-                SetColumnNull(ColumnNames.NumAprovFaturamentoDireto_oa)
-            Else
+            If Not IsColumnNull(ColumnNames.NumAprovFaturamentoDireto_oa) Then
                 objObraAprovacoesInfo.NumAprovFaturamentoDireto_oa = NumAprovFaturamentoDireto_oa
             End If
         End If

@@ -593,11 +593,7 @@ Public MustInherit Class _ObraConfigPgto
             objObraConfigPgtoInfo.Banco_ocp = Me.Banco_ocp
 
             ' When the issue type is null, the info object's issue type is left unassigned.
-            If Me.IsColumnNull(ColumnNames.TipoEmissaoPadrao_ocp) Then
-
-                Me.SetColumnNull(ColumnNames.TipoEmissaoPadrao_ocp)
-
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoEmissaoPadrao_ocp) Then
                 objObraConfigPgtoInfo.TipoEmissaoPadrao_ocp = Me.TipoEmissaoPadrao_ocp
 
             End If

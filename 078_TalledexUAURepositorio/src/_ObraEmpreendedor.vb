@@ -1697,9 +1697,7 @@ Public MustInherit Class _ObraEmpreendedor
             info.ParticipaCalcReceita_obe = Me.ParticipaCalcReceita_obe
             ' EmpresaCalcReceita_obe is copied only when the column holds a value. Otherwise
             ' the info keeps its own default for that field.
-            If MyBase.IsColumnNull(ColumnNames.EmpresaCalcReceita_obe) Then
-                MyBase.SetColumnNull(ColumnNames.EmpresaCalcReceita_obe)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.EmpresaCalcReceita_obe) Then
                 info.EmpresaCalcReceita_obe = Me.EmpresaCalcReceita_obe
             End If
         End If

@@ -1240,19 +1240,14 @@ Public MustInherit Class _ObraParametroProposta
                info.Obra_opp = Obra_opp                
                info.Dias_opp = Dias_opp                
 
-               ' A NULL column leaves info's value at its default. This SetColumnNull call acts
-               ' on this row, not on info.
-               If MyBase.IsColumnNull("PorcRec_opp") Then
-                   MyBase.SetColumnNull ("PorcRec_opp")
-               Else
+               ' A NULL column leaves info's value at its default.
+               If Not MyBase.IsColumnNull("PorcRec_opp") Then
                    info.PorcRec_opp = PorcRec_opp
                End If                
 
                info.UsrCad_opp = UsrCad_opp                
 
-               If MyBase.IsColumnNull("DataCad_opp") Then
-                   MyBase.SetColumnNull ("DataCad_opp")
-               Else
+               If Not MyBase.IsColumnNull("DataCad_opp") Then
                    info.DataCad_opp = DataCad_opp
                End If                
 

@@ -2182,21 +2182,15 @@ Public MustInherit Class _ObraRH
 
 			' For a NULL column the info field is left unset and keeps its initial value; only
 			' non-NULL values are copied.
-			If (Me.IsColumnNull("CodPesTom_Orh")) Then
-				Me.SetColumnNull("CodPesTom_Orh") 
-			Else 
+			If Not Me.IsColumnNull("CodPesTom_Orh") Then
 				objObraRHInfo.CodPesTom_Orh = Me.CodPesTom_Orh 
 			End If 
 
-			If (Me.IsColumnNull("CodGPS_Orh")) Then
-				Me.SetColumnNull("CodGPS_Orh") 
-			Else 
+			If Not Me.IsColumnNull("CodGPS_Orh") Then
 				objObraRHInfo.CodGPS_Orh = Me.CodGPS_Orh 
 			End If 
 
-			If (Me.IsColumnNull("CnpjCei_Orh")) Then
-				Me.SetColumnNull("CnpjCei_Orh") 
-			Else 
+			If Not Me.IsColumnNull("CnpjCei_Orh") Then
 				objObraRHInfo.CnpjCei_Orh = Me.CnpjCei_Orh 
 			End If 
 
@@ -2204,33 +2198,23 @@ Public MustInherit Class _ObraRH
 			objObraRHInfo.ObraProc_Orh = Me.ObraProc_Orh
 			objObraRHInfo.Desoneracao_Orh = Me.Desoneracao_Orh
 
-			If (Me.IsColumnNull("TipoCAEPF_Orh")) Then
-				Me.SetColumnNull("TipoCAEPF_Orh") 
-			Else 
+			If Not Me.IsColumnNull("TipoCAEPF_Orh") Then
 				objObraRHInfo.TipoCAEPF_Orh = Me.TipoCAEPF_Orh 
 			End If 
 
-			If (Me.IsColumnNull("TipoLotacaoTrib_Orh")) Then
-				Me.SetColumnNull("TipoLotacaoTrib_Orh") 
-			Else 
+			If Not Me.IsColumnNull("TipoLotacaoTrib_Orh") Then
 				objObraRHInfo.TipoLotacaoTrib_Orh = Me.TipoLotacaoTrib_Orh 
 			End If 
 
-			If (Me.IsColumnNull("EmpContratante_Orh")) Then
-				Me.SetColumnNull("EmpContratante_Orh") 
-			Else 
+			If Not Me.IsColumnNull("EmpContratante_Orh") Then
 				objObraRHInfo.EmpContratante_Orh = Me.EmpContratante_Orh 
 			End If 
 
-			If (Me.IsColumnNull("EmpProprietario_Orh")) Then
-				Me.SetColumnNull("EmpProprietario_Orh") 
-			Else 
+			If Not Me.IsColumnNull("EmpProprietario_Orh") Then
 				objObraRHInfo.EmpProprietario_Orh = Me.EmpProprietario_Orh 
 			End If 
 
-			If (Me.IsColumnNull("IndSubstPatrObra_Orh")) Then
-				Me.SetColumnNull("IndSubstPatrObra_Orh") 
-			Else 
+			If Not Me.IsColumnNull("IndSubstPatrObra_Orh") Then
 				objObraRHInfo.IndSubstPatrObra_Orh = Me.IndSubstPatrObra_Orh 
 			End If 
 

@@ -1003,16 +1003,12 @@ Public Function GetInfoData() As ObraShoppingInfo
         objGetInfoData.DifDespesasEmpreendedor_obrs = Me.DifDespesasEmpreendedor_obrs 
         objGetInfoData.PorcEmpreendedorFPP_obrs = Me.PorcEmpreendedorFPP_obrs 
         ' A null column leaves the info field unassigned instead of copying a value into it.
-        If (MyBase.IsColumnNull(ObraShopping.ColumnNames.PorcFundoReserva_obrs)) Then
-            MyBase.SetColumnNull(ObraShopping.ColumnNames.PorcFundoReserva_obrs)
-        Else
+        If Not MyBase.IsColumnNull(ObraShopping.ColumnNames.PorcFundoReserva_obrs) Then
             objGetInfoData.PorcFundoReserva_obrs = Me.PorcFundoReserva_obrs 
       
         End If 
 
-        If (MyBase.IsColumnNull(ObraShopping.ColumnNames.MetodoCalcCRD_obrs)) Then
-            MyBase.SetColumnNull(ObraShopping.ColumnNames.MetodoCalcCRD_obrs)
-        Else
+        If Not MyBase.IsColumnNull(ObraShopping.ColumnNames.MetodoCalcCRD_obrs) Then
             objGetInfoData.MetodoCalcCRD_obrs = Me.MetodoCalcCRD_obrs 
       
         End If 

@@ -437,9 +437,7 @@ Public MustInherit Class _ObraSuprimentos
 		' Data is copied only when the cursor is at neither EOF nor BOF, that is, on a
 		' current row. Otherwise a blank info object is returned.
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
-			If MyBase.IsColumnNull(ColumnNames.ObsOCForn_obrSup) Then
-				MyBase.SetColumnNull(ColumnNames.ObsOCForn_obrSup)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObsOCForn_obrSup) Then
 				objInfo.ObsOCForn_obrSup = Me.ObsOCForn_obrSup
 			End If
 			objInfo.Empresa_obrSup = Me.Empresa_obrSup

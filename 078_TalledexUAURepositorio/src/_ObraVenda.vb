@@ -1030,9 +1030,7 @@ Public MustInherit Class _ObraVenda
 		dados.Num_obrv = Me.Num_obrv
 		dados.Empresa_obrv = Me.Empresa_obrv
 		dados.Obra_obrv = Me.Obra_obrv
-            If MyBase.IsColumnNull("ContratoFinanciamento_obrv") Then
-                Me.SetColumnNull("ContratoFinanciamento_obrv")
-            Else
+            If Not MyBase.IsColumnNull("ContratoFinanciamento_obrv") Then
                 dados.ContratoFinanciamento_obrv = Me.ContratoFinanciamento_obrv
             End If
 

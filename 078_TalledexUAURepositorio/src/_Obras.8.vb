@@ -30,123 +30,122 @@ Partial Public MustInherit Class _Obras
             lRecord.Fisc_obr = Fisc_obr
             lRecord.Descr_obr = Descr_obr
             ' Optional columns all follow one pattern. When the column is null, the record
-            ' member is never assigned and keeps whatever ObrasInfo starts with. SetColumnNull
-            ' is called on this entity, not on lRecord. A new nullable column should copy this
-            ' If/Else form rather than the plain assignment, so that the property is not read
-            ' for a null column.
-            If Me.IsColumnNull("Ender_obr") Then Me.SetColumnNull("Ender_obr") Else lRecord.Ender_obr = Ender_obr
-            If Me.IsColumnNull("Setor_obr") Then Me.SetColumnNull("Setor_obr") Else lRecord.Setor_obr = Setor_obr
-            If Me.IsColumnNull("Cid_obr") Then Me.SetColumnNull("Cid_obr") Else lRecord.Cid_obr = Cid_obr
-            If Me.IsColumnNull("Uf_obr") Then Me.SetColumnNull("Uf_obr") Else lRecord.Uf_obr = Uf_obr
+            ' member is never assigned and keeps whatever ObrasInfo starts with. A new nullable
+            ' column should copy this guarded form rather than the plain assignment, so that the
+            ' property is not read for a null column.
+            If Not Me.IsColumnNull("Ender_obr") Then lRecord.Ender_obr = Ender_obr
+            If Not Me.IsColumnNull("Setor_obr") Then lRecord.Setor_obr = Setor_obr
+            If Not Me.IsColumnNull("Cid_obr") Then lRecord.Cid_obr = Cid_obr
+            If Not Me.IsColumnNull("Uf_obr") Then lRecord.Uf_obr = Uf_obr
             ' Like Cod_obr, Cep_obr, the two dates and Status_obr are assigned with no null
             ' test, so the row is expected to hold a value for each of them.
             lRecord.Cep_obr = Cep_obr
             lRecord.Dtini_obr = Dtini_obr
             lRecord.Dtfim_obr = Dtfim_obr
             lRecord.Status_obr = Status_obr
-            If Me.IsColumnNull("Fone_obr") Then Me.SetColumnNull("Fone_obr") Else lRecord.Fone_obr = Fone_obr
-            If Me.IsColumnNull("Fax_obr") Then Me.SetColumnNull("Fax_obr") Else lRecord.Fax_obr = Fax_obr
-            If Me.IsColumnNull("CodGrupo_obr") Then Me.SetColumnNull("CodGrupo_obr") Else lRecord.CodGrupo_obr = CodGrupo_obr
+            If Not Me.IsColumnNull("Fone_obr") Then lRecord.Fone_obr = Fone_obr
+            If Not Me.IsColumnNull("Fax_obr") Then lRecord.Fax_obr = Fax_obr
+            If Not Me.IsColumnNull("CodGrupo_obr") Then lRecord.CodGrupo_obr = CodGrupo_obr
             lRecord.TipoObra_obr = TipoObra_obr
             lRecord.FiscRec_obr = FiscRec_obr
-            If Me.IsColumnNull("EnderEntr_obr") Then Me.SetColumnNull("EnderEntr_obr") Else lRecord.EnderEntr_obr = EnderEntr_obr
-            If Me.IsColumnNull("SetorEntr_obr") Then Me.SetColumnNull("SetorEntr_obr") Else lRecord.SetorEntr_obr = SetorEntr_obr
-            If Me.IsColumnNull("CidEntr_obr") Then Me.SetColumnNull("CidEntr_obr") Else lRecord.CidEntr_obr = CidEntr_obr
-            If Me.IsColumnNull("UfEntr_obr") Then Me.SetColumnNull("UfEntr_obr") Else lRecord.UfEntr_obr = UfEntr_obr
+            If Not Me.IsColumnNull("EnderEntr_obr") Then lRecord.EnderEntr_obr = EnderEntr_obr
+            If Not Me.IsColumnNull("SetorEntr_obr") Then lRecord.SetorEntr_obr = SetorEntr_obr
+            If Not Me.IsColumnNull("CidEntr_obr") Then lRecord.CidEntr_obr = CidEntr_obr
+            If Not Me.IsColumnNull("UfEntr_obr") Then lRecord.UfEntr_obr = UfEntr_obr
             ' CepEntr_obr is a plain assignment, while the delivery columns around it
             ' (EnderEntr_obr to UfEntr_obr) are guarded. Moving it into the guarded form
             ' changes what the record holds when the column is null.
             lRecord.CepEntr_obr = CepEntr_obr
-            If Me.IsColumnNull("TipoOC_obr") Then Me.SetColumnNull("TipoOC_obr") Else lRecord.TipoOC_obr = TipoOC_obr
-            If Me.IsColumnNull("EmpPaga_obr") Then Me.SetColumnNull("EmpPaga_obr") Else lRecord.EmpPaga_obr = EmpPaga_obr
-            If Me.IsColumnNull("EmpFatura_obr") Then Me.SetColumnNull("EmpFatura_obr") Else lRecord.EmpFatura_obr = EmpFatura_obr
-            If Me.IsColumnNull("CodObrNet_obr") Then Me.SetColumnNull("CodObrNet_obr") Else lRecord.CodObrNet_obr = CodObrNet_obr
-            If Me.IsColumnNull("CodCentroCustoNet_obr") Then Me.SetColumnNull("CodCentroCustoNet_obr") Else lRecord.CodCentroCustoNet_obr = CodCentroCustoNet_obr
-            If Me.IsColumnNull("CodEnderEntregaNet_obr") Then Me.SetColumnNull("CodEnderEntregaNet_obr") Else lRecord.CodEnderEntregaNet_obr = CodEnderEntregaNet_obr
-            If Me.IsColumnNull("CodRegiaoNet_obr") Then Me.SetColumnNull("CodRegiaoNet_obr") Else lRecord.CodRegiaoNet_obr = CodRegiaoNet_obr
-            If Me.IsColumnNull("DataCad_obr") Then Me.SetColumnNull("DataCad_obr") Else lRecord.DataCad_obr = DataCad_obr
-            If Me.IsColumnNull("UsrCad_obr") Then Me.SetColumnNull("UsrCad_obr") Else lRecord.UsrCad_obr = UsrCad_obr
-            If Me.IsColumnNull("DataAlt_obr") Then Me.SetColumnNull("DataAlt_obr") Else lRecord.DataAlt_obr = DataAlt_obr
-            If Me.IsColumnNull("UsrAlt_obr") Then Me.SetColumnNull("UsrAlt_obr") Else lRecord.UsrAlt_obr = UsrAlt_obr
-            If Me.IsColumnNull("Anexos_obr") Then Me.SetColumnNull("Anexos_obr") Else lRecord.Anexos_obr = Anexos_obr
-            If Me.IsColumnNull("CarenciaAtraso_obr") Then Me.SetColumnNull("CarenciaAtraso_obr") Else lRecord.CarenciaAtraso_obr = CarenciaAtraso_obr
-            If Me.IsColumnNull("Multa_obr") Then Me.SetColumnNull("Multa_obr") Else lRecord.Multa_obr = Multa_obr
-            If Me.IsColumnNull("Juros_obr") Then Me.SetColumnNull("Juros_obr") Else lRecord.Juros_obr = Juros_obr
+            If Not Me.IsColumnNull("TipoOC_obr") Then lRecord.TipoOC_obr = TipoOC_obr
+            If Not Me.IsColumnNull("EmpPaga_obr") Then lRecord.EmpPaga_obr = EmpPaga_obr
+            If Not Me.IsColumnNull("EmpFatura_obr") Then lRecord.EmpFatura_obr = EmpFatura_obr
+            If Not Me.IsColumnNull("CodObrNet_obr") Then lRecord.CodObrNet_obr = CodObrNet_obr
+            If Not Me.IsColumnNull("CodCentroCustoNet_obr") Then lRecord.CodCentroCustoNet_obr = CodCentroCustoNet_obr
+            If Not Me.IsColumnNull("CodEnderEntregaNet_obr") Then lRecord.CodEnderEntregaNet_obr = CodEnderEntregaNet_obr
+            If Not Me.IsColumnNull("CodRegiaoNet_obr") Then lRecord.CodRegiaoNet_obr = CodRegiaoNet_obr
+            If Not Me.IsColumnNull("DataCad_obr") Then lRecord.DataCad_obr = DataCad_obr
+            If Not Me.IsColumnNull("UsrCad_obr") Then lRecord.UsrCad_obr = UsrCad_obr
+            If Not Me.IsColumnNull("DataAlt_obr") Then lRecord.DataAlt_obr = DataAlt_obr
+            If Not Me.IsColumnNull("UsrAlt_obr") Then lRecord.UsrAlt_obr = UsrAlt_obr
+            If Not Me.IsColumnNull("Anexos_obr") Then lRecord.Anexos_obr = Anexos_obr
+            If Not Me.IsColumnNull("CarenciaAtraso_obr") Then lRecord.CarenciaAtraso_obr = CarenciaAtraso_obr
+            If Not Me.IsColumnNull("Multa_obr") Then lRecord.Multa_obr = Multa_obr
+            If Not Me.IsColumnNull("Juros_obr") Then lRecord.Juros_obr = Juros_obr
             ' JurosContrato_obr, CorrecaoAtr_obr and the two TipoUtil columns are plain
             ' assignments, unlike Multa_obr and Juros_obr just above.
             lRecord.JurosContrato_obr = JurosContrato_obr
             lRecord.CorrecaoAtr_obr = CorrecaoAtr_obr
             lRecord.TipoUtilFis_Obr = TipoUtilFis_Obr
             lRecord.TipoUtilFin_Obr = TipoUtilFin_Obr
-            If Me.IsColumnNull("FoneEntr_obr") Then Me.SetColumnNull("FoneEntr_obr") Else lRecord.FoneEntr_obr = FoneEntr_obr
-            If Me.IsColumnNull("FaxEntr_obr") Then Me.SetColumnNull("FaxEntr_obr") Else lRecord.FaxEntr_obr = FaxEntr_obr
-            If Me.IsColumnNull("MesReplanejar_obr") Then Me.SetColumnNull("MesReplanejar_obr") Else lRecord.MesReplanejar_obr = MesReplanejar_obr
-            If Me.IsColumnNull("ContaPlc_obr") Then Me.SetColumnNull("ContaPlc_obr") Else lRecord.ContaPlc_obr = ContaPlc_obr
-            If Me.IsColumnNull("ContaBanco_obr") Then Me.SetColumnNull("ContaBanco_obr") Else lRecord.ContaBanco_obr = ContaBanco_obr
-            If Me.IsColumnNull("NumeroBanco_obr") Then Me.SetColumnNull("NumeroBanco_obr") Else lRecord.NumeroBanco_obr = NumeroBanco_obr
-            If Me.IsColumnNull("Carteira_obr") Then Me.SetColumnNull("Carteira_obr") Else lRecord.Carteira_obr = Carteira_obr
-            If Me.IsColumnNull("LotacaoFolha_obr") Then Me.SetColumnNull("LotacaoFolha_obr") Else lRecord.LotacaoFolha_obr = LotacaoFolha_obr
-            If Me.IsColumnNull("CEI_obr") Then Me.SetColumnNull("CEI_obr") Else lRecord.CEI_obr = CEI_obr
-            If Me.IsColumnNull("NumCid_obr") Then Me.SetColumnNull("NumCid_obr") Else lRecord.NumCid_obr = NumCid_obr
-            If Me.IsColumnNull("NumCidEntr_obr") Then Me.SetColumnNull("NumCidEntr_obr") Else lRecord.NumCidEntr_obr = NumCidEntr_obr
-            If Me.IsColumnNull("PorcTolEntrega_obr") Then Me.SetColumnNull("PorcTolEntrega_obr") Else lRecord.PorcTolEntrega_obr = PorcTolEntrega_obr
-            If Me.IsColumnNull("ContaBancoPg_obr") Then Me.SetColumnNull("ContaBancoPg_obr") Else lRecord.ContaBancoPg_obr = ContaBancoPg_obr
-            If Me.IsColumnNull("NumeroBancoPg_obr") Then Me.SetColumnNull("NumeroBancoPg_obr") Else lRecord.NumeroBancoPg_obr = NumeroBancoPg_obr
+            If Not Me.IsColumnNull("FoneEntr_obr") Then lRecord.FoneEntr_obr = FoneEntr_obr
+            If Not Me.IsColumnNull("FaxEntr_obr") Then lRecord.FaxEntr_obr = FaxEntr_obr
+            If Not Me.IsColumnNull("MesReplanejar_obr") Then lRecord.MesReplanejar_obr = MesReplanejar_obr
+            If Not Me.IsColumnNull("ContaPlc_obr") Then lRecord.ContaPlc_obr = ContaPlc_obr
+            If Not Me.IsColumnNull("ContaBanco_obr") Then lRecord.ContaBanco_obr = ContaBanco_obr
+            If Not Me.IsColumnNull("NumeroBanco_obr") Then lRecord.NumeroBanco_obr = NumeroBanco_obr
+            If Not Me.IsColumnNull("Carteira_obr") Then lRecord.Carteira_obr = Carteira_obr
+            If Not Me.IsColumnNull("LotacaoFolha_obr") Then lRecord.LotacaoFolha_obr = LotacaoFolha_obr
+            If Not Me.IsColumnNull("CEI_obr") Then lRecord.CEI_obr = CEI_obr
+            If Not Me.IsColumnNull("NumCid_obr") Then lRecord.NumCid_obr = NumCid_obr
+            If Not Me.IsColumnNull("NumCidEntr_obr") Then lRecord.NumCidEntr_obr = NumCidEntr_obr
+            If Not Me.IsColumnNull("PorcTolEntrega_obr") Then lRecord.PorcTolEntrega_obr = PorcTolEntrega_obr
+            If Not Me.IsColumnNull("ContaBancoPg_obr") Then lRecord.ContaBancoPg_obr = ContaBancoPg_obr
+            If Not Me.IsColumnNull("NumeroBancoPg_obr") Then lRecord.NumeroBancoPg_obr = NumeroBancoPg_obr
             ' Empresa_obr sits among the guarded bank columns but has no null test of its own.
             lRecord.Empresa_obr = Empresa_obr
-            If Me.IsColumnNull("NumeroBancoAdm_obr") Then Me.SetColumnNull("NumeroBancoAdm_obr") Else lRecord.NumeroBancoAdm_obr = NumeroBancoAdm_obr
-            If Me.IsColumnNull("ContaBancoAdm_obr") Then Me.SetColumnNull("ContaBancoAdm_obr") Else lRecord.ContaBancoAdm_obr = ContaBancoAdm_obr
-            If Me.IsColumnNull("CarteiraAdm_obr") Then Me.SetColumnNull("CarteiraAdm_obr") Else lRecord.CarteiraAdm_obr = CarteiraAdm_obr
+            If Not Me.IsColumnNull("NumeroBancoAdm_obr") Then lRecord.NumeroBancoAdm_obr = NumeroBancoAdm_obr
+            If Not Me.IsColumnNull("ContaBancoAdm_obr") Then lRecord.ContaBancoAdm_obr = ContaBancoAdm_obr
+            If Not Me.IsColumnNull("CarteiraAdm_obr") Then lRecord.CarteiraAdm_obr = CarteiraAdm_obr
             lRecord.ValidaFeriado_Obr = ValidaFeriado_Obr
-            If Me.IsColumnNull("NumSet_obr") Then Me.SetColumnNull("NumSet_obr") Else lRecord.NumSet_obr = NumSet_obr
-            If Me.IsColumnNull("NumContEmpree_obr") Then Me.SetColumnNull("NumContEmpree_obr") Else lRecord.NumContEmpree_obr = NumContEmpree_obr
-            If Me.IsColumnNull("NumEmpree_obr") Then Me.SetColumnNull("NumEmpree_obr") Else lRecord.NumEmpree_obr = NumEmpree_obr
+            If Not Me.IsColumnNull("NumSet_obr") Then lRecord.NumSet_obr = NumSet_obr
+            If Not Me.IsColumnNull("NumContEmpree_obr") Then lRecord.NumContEmpree_obr = NumContEmpree_obr
+            If Not Me.IsColumnNull("NumEmpree_obr") Then lRecord.NumEmpree_obr = NumEmpree_obr
             lRecord.ReajusteAnual_obr = ReajusteAnual_obr
-            If Me.IsColumnNull("DataLancamento_obr") Then Me.SetColumnNull("DataLancamento_obr") Else lRecord.DataLancamento_obr = DataLancamento_obr
-            If Me.IsColumnNull("NumCreci_obr") Then Me.SetColumnNull("NumCreci_obr") Else lRecord.NumCreci_obr = NumCreci_obr
-            If Me.IsColumnNull("TipoCreci_obr") Then Me.SetColumnNull("TipoCreci_obr") Else lRecord.TipoCreci_obr = TipoCreci_obr
-            If Me.IsColumnNull("FimAnuncio_obr") Then Me.SetColumnNull("FimAnuncio_obr") Else lRecord.FimAnuncio_obr = FimAnuncio_obr
+            If Not Me.IsColumnNull("DataLancamento_obr") Then lRecord.DataLancamento_obr = DataLancamento_obr
+            If Not Me.IsColumnNull("NumCreci_obr") Then lRecord.NumCreci_obr = NumCreci_obr
+            If Not Me.IsColumnNull("TipoCreci_obr") Then lRecord.TipoCreci_obr = TipoCreci_obr
+            If Not Me.IsColumnNull("FimAnuncio_obr") Then lRecord.FimAnuncio_obr = FimAnuncio_obr
             lRecord.DiaUtil_Obr = DiaUtil_Obr
-            If Me.IsColumnNull("EmpresaIntermediadora_Obr") Then Me.SetColumnNull("EmpresaIntermediadora_Obr") Else lRecord.EmpresaIntermediadora_Obr = EmpresaIntermediadora_Obr
-            If Me.IsColumnNull("EmpSet_obr") Then Me.SetColumnNull("EmpSet_obr") Else lRecord.EmpSet_obr = EmpSet_obr
+            If Not Me.IsColumnNull("EmpresaIntermediadora_Obr") Then lRecord.EmpresaIntermediadora_Obr = EmpresaIntermediadora_Obr
+            If Not Me.IsColumnNull("EmpSet_obr") Then lRecord.EmpSet_obr = EmpSet_obr
             lRecord.CustoDesembolso_Obr = CustoDesembolso_Obr
-            If Me.IsColumnNull("DDDFone_Obr") Then Me.SetColumnNull("DDDFone_Obr") Else lRecord.DDDFone_Obr = DDDFone_Obr
-            If Me.IsColumnNull("DDDFoneEntr_Obr") Then Me.SetColumnNull("DDDFoneEntr_Obr") Else lRecord.DDDFoneEntr_Obr = DDDFoneEntr_Obr
-            If Me.IsColumnNull("DDDFax_Obr") Then Me.SetColumnNull("DDDFax_Obr") Else lRecord.DDDFax_Obr = DDDFax_Obr
-            If Me.IsColumnNull("DDDFaxEnt_Obr") Then Me.SetColumnNull("DDDFaxEnt_Obr") Else lRecord.DDDFaxEnt_Obr = DDDFaxEnt_Obr
+            If Not Me.IsColumnNull("DDDFone_Obr") Then lRecord.DDDFone_Obr = DDDFone_Obr
+            If Not Me.IsColumnNull("DDDFoneEntr_Obr") Then lRecord.DDDFoneEntr_Obr = DDDFoneEntr_Obr
+            If Not Me.IsColumnNull("DDDFax_Obr") Then lRecord.DDDFax_Obr = DDDFax_Obr
+            If Not Me.IsColumnNull("DDDFaxEnt_Obr") Then lRecord.DDDFaxEnt_Obr = DDDFaxEnt_Obr
             lRecord.BoletoDetalhado_obr = BoletoDetalhado_obr
-            If Me.IsColumnNull("PorcTxAdm_Obr") Then Me.SetColumnNull("PorcTxAdm_Obr") Else lRecord.PorcTxAdm_Obr = PorcTxAdm_Obr
+            If Not Me.IsColumnNull("PorcTxAdm_Obr") Then lRecord.PorcTxAdm_Obr = PorcTxAdm_Obr
             lRecord.FecharMesAutomatico_obr = FecharMesAutomatico_obr
-            If Me.IsColumnNull("TipoCaucaoTxAdm_Obr") Then Me.SetColumnNull("TipoCaucaoTxAdm_Obr") Else lRecord.TipoCaucaoTxAdm_Obr = TipoCaucaoTxAdm_Obr
+            If Not Me.IsColumnNull("TipoCaucaoTxAdm_Obr") Then lRecord.TipoCaucaoTxAdm_Obr = TipoCaucaoTxAdm_Obr
             lRecord.CaucaoTxAdm_Obr = CaucaoTxAdm_Obr
             lRecord.ImpostosTxAdm_Obr = ImpostosTxAdm_Obr
-            If Me.IsColumnNull("NumPcbObra_obr") Then Me.SetColumnNull("NumPcbObra_obr") Else lRecord.NumPcbObra_obr = NumPcbObra_obr
-            If Me.IsColumnNull("NumPcbAdm_obr") Then Me.SetColumnNull("NumPcbAdm_obr") Else lRecord.NumPcbAdm_obr = NumPcbAdm_obr
-            If Me.IsColumnNull("NumPcbAvulso_obr") Then Me.SetColumnNull("NumPcbAvulso_obr") Else lRecord.NumPcbAvulso_obr = NumPcbAvulso_obr
+            If Not Me.IsColumnNull("NumPcbObra_obr") Then lRecord.NumPcbObra_obr = NumPcbObra_obr
+            If Not Me.IsColumnNull("NumPcbAdm_obr") Then lRecord.NumPcbAdm_obr = NumPcbAdm_obr
+            If Not Me.IsColumnNull("NumPcbAvulso_obr") Then lRecord.NumPcbAvulso_obr = NumPcbAvulso_obr
             lRecord.AtInat_obr = AtInat_obr
-            If Me.IsColumnNull("TipoTxAdm_Obr") Then Me.SetColumnNull("TipoTxAdm_Obr") Else lRecord.TipoTxAdm_Obr = TipoTxAdm_Obr
+            If Not Me.IsColumnNull("TipoTxAdm_Obr") Then lRecord.TipoTxAdm_Obr = TipoTxAdm_Obr
             lRecord.ApropriarCustoDtPgto_Obr = ApropriarCustoDtPgto_Obr
             lRecord.ProcessoPago_Obr = ProcessoPago_Obr
-            If Me.IsColumnNull("NumeroBancoBI_obr") Then Me.SetColumnNull("NumeroBancoBI_obr") Else lRecord.NumeroBancoBI_obr = NumeroBancoBI_obr
-            If Me.IsColumnNull("ContaBi_obr") Then Me.SetColumnNull("ContaBi_obr") Else lRecord.ContaBi_obr = ContaBi_obr
-            If Me.IsColumnNull("PorcTotPrecoUnit_Obr") Then Me.SetColumnNull("PorcTotPrecoUnit_Obr") Else lRecord.PorcTotPrecoUnit_Obr = PorcTotPrecoUnit_Obr
+            If Not Me.IsColumnNull("NumeroBancoBI_obr") Then lRecord.NumeroBancoBI_obr = NumeroBancoBI_obr
+            If Not Me.IsColumnNull("ContaBi_obr") Then lRecord.ContaBi_obr = ContaBi_obr
+            If Not Me.IsColumnNull("PorcTotPrecoUnit_Obr") Then lRecord.PorcTotPrecoUnit_Obr = PorcTotPrecoUnit_Obr
             lRecord.ApontSiAplic_obr = ApontSiAplic_obr
             lRecord.ControlaEstornoPL_obr = ControlaEstornoPL_obr
             lRecord.FiscFolha_obr = FiscFolha_obr
-            If Me.IsColumnNull("ParcCustaAdm_obr") Then Me.SetColumnNull("ParcCustaAdm_obr") Else lRecord.ParcCustaAdm_obr = ParcCustaAdm_obr
-            If Me.IsColumnNull("ConvenioBancoPg_obr") Then Me.SetColumnNull("ConvenioBancoPg_obr") Else lRecord.ConvenioBancoPg_obr = ConvenioBancoPg_obr
+            If Not Me.IsColumnNull("ParcCustaAdm_obr") Then lRecord.ParcCustaAdm_obr = ParcCustaAdm_obr
+            If Not Me.IsColumnNull("ConvenioBancoPg_obr") Then lRecord.ConvenioBancoPg_obr = ConvenioBancoPg_obr
             lRecord.ControlaValorLimite_obr = ControlaValorLimite_obr
-            If Me.IsColumnNull("PorcInadimp_obr") Then Me.SetColumnNull("PorcInadimp_obr") Else lRecord.PorcInadimp_obr = PorcInadimp_obr
+            If Not Me.IsColumnNull("PorcInadimp_obr") Then lRecord.PorcInadimp_obr = PorcInadimp_obr
             lRecord.ControleSolicitacao_obr = ControleSolicitacao_obr
             lRecord.ObraTipoDepart_Obr = ObraTipoDepart_Obr
-            If Me.IsColumnNull("CodGrupoContabil_obr") Then Me.SetColumnNull("CodGrupoContabil_obr") Else lRecord.CodGrupoContabil_obr = CodGrupoContabil_obr
+            If Not Me.IsColumnNull("CodGrupoContabil_obr") Then lRecord.CodGrupoContabil_obr = CodGrupoContabil_obr
             lRecord.ControlaServExterno_obr = ControlaServExterno_obr
-            If Me.IsColumnNull("MaxParcelamento_obr") Then Me.SetColumnNull("MaxParcelamento_obr") Else lRecord.MaxParcelamento_obr = MaxParcelamento_obr
-            If Me.IsColumnNull("ModalidadesCartao_obr") Then Me.SetColumnNull("ModalidadesCartao_obr") Else lRecord.ModalidadesCartao_obr = ModalidadesCartao_obr
-            If Me.IsColumnNull("FiscControleFin_obr") Then Me.SetColumnNull("FiscControleFin_obr") Else lRecord.FiscControleFin_obr = FiscControleFin_obr
-            If Me.IsColumnNull("CodPesObra_obr") Then Me.SetColumnNull("CodPesObra_obr") Else lRecord.CodPesObra_obr = CodPesObra_obr
-            If Me.IsColumnNull("PorcTotPrecoUnitReducao_Obr") Then Me.SetColumnNull("PorcTotPrecoUnitReducao_Obr") Else lRecord.PorcTotPrecoUnitReducao_Obr = PorcTotPrecoUnitReducao_Obr
-            If Me.IsColumnNull("NumPcbAvulsoPIX_obr") Then Me.SetColumnNull("NumPcbAvulsoPIX_obr") Else lRecord.NumPcbAvulsoPIX_obr = NumPcbAvulsoPIX_obr
+            If Not Me.IsColumnNull("MaxParcelamento_obr") Then lRecord.MaxParcelamento_obr = MaxParcelamento_obr
+            If Not Me.IsColumnNull("ModalidadesCartao_obr") Then lRecord.ModalidadesCartao_obr = ModalidadesCartao_obr
+            If Not Me.IsColumnNull("FiscControleFin_obr") Then lRecord.FiscControleFin_obr = FiscControleFin_obr
+            If Not Me.IsColumnNull("CodPesObra_obr") Then lRecord.CodPesObra_obr = CodPesObra_obr
+            If Not Me.IsColumnNull("PorcTotPrecoUnitReducao_Obr") Then lRecord.PorcTotPrecoUnitReducao_Obr = PorcTotPrecoUnitReducao_Obr
+            If Not Me.IsColumnNull("NumPcbAvulsoPIX_obr") Then lRecord.NumPcbAvulsoPIX_obr = NumPcbAvulsoPIX_obr
         End If
 
         ' The result is never Nothing. With no current row, every member still holds its

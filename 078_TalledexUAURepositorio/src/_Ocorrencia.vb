@@ -1359,9 +1359,7 @@ Public MustInherit Class _Ocorrencia
 			objOcorrenciaInfo.Descr_oco = Me.Descr_oco
 			' A null category is not copied into the info, so its CodCateg_oco keeps whatever
 			' the new instance holds.
-			If MyBase.IsColumnNull("CodCateg_oco") Then
-				MyBase.SetColumnNull("CodCateg_oco")
-			Else
+			If Not MyBase.IsColumnNull("CodCateg_oco") Then
 				objOcorrenciaInfo.CodCateg_oco = Me.CodCateg_oco
 			End If
 			objOcorrenciaInfo.UsrCad_oco = Me.UsrCad_oco

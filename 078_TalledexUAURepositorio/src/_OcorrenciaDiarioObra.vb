@@ -930,9 +930,7 @@ Public MustInherit Class _OcorrenciaDiarioObra
 			If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 				objOcorrenciaDiarioObraInfo.NumOco_odo = Me.NumOco_odo
 				objOcorrenciaDiarioObraInfo.NumDiario_odo = Me.NumDiario_odo
-				If Me.IsColumnNull(ColumnNames.Motivo_odo) Then
-					SetColumnNull(ColumnNames.Motivo_odo)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Motivo_odo) Then
 					objOcorrenciaDiarioObraInfo.Motivo_odo = Me.Motivo_odo
 				End If
 			End If

@@ -718,9 +718,7 @@ Public MustInherit Class _OcorrenciaEnvioLote
 
 			' A null Localizacao_ocEvLt leaves the info object's field unset. All other columns
 			' are always copied.
-			If Me.IsColumnNull(ColumnNames.Localizacao_ocEvLt) Then
-				Me.SetColumnNull(ColumnNames.Localizacao_ocEvLt)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Localizacao_ocEvLt) Then
 				objOcorrenciaEnvioLoteInfo.Localizacao_ocEvLt = Me.Localizacao_ocEvLt
 			End If
 

@@ -683,15 +683,11 @@ Public MustInherit Class _OcorrenciaEvento
             objInfo.CodOcorrencia_ocEvt = CodOcorrencia_ocEvt
             ' A null column is left unset on the info object, which keeps its own default for
             ' that field.
-            If MyBase.IsColumnNull("Descicao_ocEvt") Then
-                MyBase.SetColumnNull("Descicao_ocEvt")
-            Else
+            If Not MyBase.IsColumnNull("Descicao_ocEvt") Then
                 objInfo.Descicao_ocEvt = Descicao_ocEvt
             End If
             objInfo.TipoOcorrencia_ocEvt = TipoOcorrencia_ocEvt
-            If MyBase.IsColumnNull("Localizacao_ocEvt") Then
-                MyBase.SetColumnNull("Localizacao_ocEvt")
-            Else
+            If Not MyBase.IsColumnNull("Localizacao_ocEvt") Then
                 objInfo.Localizacao_ocEvt = Localizacao_ocEvt
             End If
             objInfo.DtAlteracao_ocEvt = DtAlteracao_ocEvt

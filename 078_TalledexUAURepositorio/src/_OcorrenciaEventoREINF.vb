@@ -1595,9 +1595,7 @@ Public MustInherit Class _OcorrenciaEventoREINF
 			objOcorrenciaEventoREINFInfo.TipoOcorrencia_oevtr = Me.TipoOcorrencia_oevtr
  			' A null Localizacao_oevtr is not copied, so the info keeps its own default for that
  			' field.
- 			If me.IsColumnNull("Localizacao_oevtr") Then
-			 	Me.SetColumnNull("Localizacao_oevtr")
-		 	Else
+ 			If Not me.IsColumnNull("Localizacao_oevtr") Then
 				objOcorrenciaEventoREINFInfo.Localizacao_oevtr = Me.Localizacao_oevtr
 			End If
 			objOcorrenciaEventoREINFInfo.DataCad_oevtr = Me.DataCad_oevtr

@@ -811,9 +811,7 @@ End Sub
             infoData.TipoOcorrencia_oloevtr = Me.TipoOcorrencia_oloevtr
             ' A null Localizacao_oloevtr leaves the info's value unset instead of reading it
             ' through the typed getter.
-            If Me.IsColumnNull(ColumnNames.Localizacao_oloevtr) Then
-                Me.SetColumnNull(ColumnNames.Localizacao_oloevtr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Localizacao_oloevtr) Then
                 infoData.Localizacao_oloevtr = Me.Localizacao_oloevtr
             End If
             infoData.DataCad_oloevtr = Me.DataCad_oloevtr

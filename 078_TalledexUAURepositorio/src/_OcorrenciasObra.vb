@@ -477,9 +477,7 @@ Public Sub Delete(Num_ocob as Int32)
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objOcorrenciasObraInfo.Num_ocob = Me.Num_ocob
             ' A NULL description leaves Descricao_ocob unset on the returned info object.
-            If Me.IsColumnNull("Descricao_ocob") Then
-                Me.SetColumnNull("Descricao_ocob")
-            Else
+            If Not Me.IsColumnNull("Descricao_ocob") Then
                 objOcorrenciasObraInfo.Descricao_ocob = Me.Descricao_ocob
             End If
 

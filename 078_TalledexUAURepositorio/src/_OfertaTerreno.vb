@@ -740,22 +740,16 @@ Inherits SqlClientEntity
             objInfo.Proposta_Of = Me.Proposta_Of
             ' For a null optional column, the matching field of the returned object is not
             ' assigned and keeps its default.
-            If Me.IsColumnNull(ColumnNames.Observacao_Of) Then
-               Me.SetColumnNull(ColumnNames.Observacao_Of)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Observacao_Of) Then
                objInfo.Observacao_Of = Me.Observacao_Of
             End If
             objInfo.Aprovado_Of = Me.Aprovado_Of
             objInfo.UsrCad_Of = Me.UsrCad_Of
             objInfo.DataCad_Of = Me.DataCad_Of
-            If Me.IsColumnNull(ColumnNames.UsrAlt_Of) Then
-               Me.SetColumnNull(ColumnNames.UsrAlt_Of)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrAlt_Of) Then
                objInfo.UsrAlt_Of = Me.UsrAlt_Of
             End If
-            If Me.IsColumnNull(ColumnNames.DataAlt_Of) Then
-               Me.SetColumnNull(ColumnNames.DataAlt_Of)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataAlt_Of) Then
                objInfo.DataAlt_Of = Me.DataAlt_Of
             End If
             objInfo.Anexos_Of = Me.Anexos_Of

@@ -1707,17 +1707,13 @@ Public MustInherit Class _OrcaPlanInsumo
             objOrcaPlanInsumoInfo.NumCio_opi = Me.NumCio_opi
             ' When NumPi_opi or ValorSincronizado_opi is null in the row, the matching field on
             ' the returned info object is left unassigned.
-            If Me.IsColumnNull("NumPi_opi") Then
-                MyBase.SetColumnNull("NumPi_opi")
-            Else
+            If Not Me.IsColumnNull("NumPi_opi") Then
                 objOrcaPlanInsumoInfo.NumPi_opi = Me.NumPi_opi
             End If
             objOrcaPlanInsumoInfo.TipoAtualizacao_opi = Me.TipoAtualizacao_opi
             objOrcaPlanInsumoInfo.Peso_opi = Me.Peso_opi
             objOrcaPlanInsumoInfo.Sincronizado_opi = Me.Sincronizado_opi
-            If Me.IsColumnNull("ValorSincronizado_opi") Then
-                MyBase.SetColumnNull("ValorSincronizado_opi")
-            Else
+            If Not Me.IsColumnNull("ValorSincronizado_opi") Then
                 objOrcaPlanInsumoInfo.ValorSincronizado_opi = Me.ValorSincronizado_opi
             End If
 

@@ -1468,129 +1468,81 @@ Public MustInherit Class _Orcamento
 			' For a null column the matching info field is not assigned, so it keeps the value
 			' a new OrcamentoInfo starts with. Callers cannot tell that value apart from a
 			' stored one through the field alone.
-			If Me.IsColumnNull(ColumnNames.Desc_orc) Then
-				Me.SetColumnNull(ColumnNames.Desc_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Desc_orc) Then
 				infoData.Desc_orc = Me.Desc_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.Data_orc) Then
-				Me.SetColumnNull(ColumnNames.Data_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Data_orc) Then
 				infoData.Data_orc = Me.Data_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.Quem_orc) Then
-				Me.SetColumnNull(ColumnNames.Quem_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Quem_orc) Then
 				infoData.Quem_orc = Me.Quem_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.CustoTot_orc) Then
-				Me.SetColumnNull(ColumnNames.CustoTot_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CustoTot_orc) Then
 				infoData.CustoTot_orc = Me.CustoTot_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.KR_orc) Then
-				Me.SetColumnNull(ColumnNames.KR_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.KR_orc) Then
 				infoData.KR_orc = Me.KR_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.BDI_orc) Then
-				Me.SetColumnNull(ColumnNames.BDI_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.BDI_orc) Then
 				infoData.BDI_orc = Me.BDI_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.DMT_orc) Then
-				Me.SetColumnNull(ColumnNames.DMT_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DMT_orc) Then
 				infoData.DMT_orc = Me.DMT_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.Qtde_orc) Then
-				Me.SetColumnNull(ColumnNames.Qtde_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Qtde_orc) Then
 				infoData.Qtde_orc = Me.Qtde_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.ProdEq_orc) Then
-				Me.SetColumnNull(ColumnNames.ProdEq_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ProdEq_orc) Then
 				infoData.ProdEq_orc = Me.ProdEq_orc
 			End If
 			' CalcAut_orc, VisualKR_orc, Calculado_orc and ControleFisico_orc are read with no
 			' null check, matching the unconditional copy in AddNew.
 			infoData.CalcAut_orc = Me.CalcAut_orc
-			If Me.IsColumnNull(ColumnNames.QtdeTot_orc) Then
-				Me.SetColumnNull(ColumnNames.QtdeTot_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.QtdeTot_orc) Then
 				infoData.QtdeTot_orc = Me.QtdeTot_orc
 			End If
 			infoData.VisualKR_orc = Me.VisualKR_orc
-			If Me.IsColumnNull(ColumnNames.SubTotal_orc) Then
-				Me.SetColumnNull(ColumnNames.SubTotal_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.SubTotal_orc) Then
 				infoData.SubTotal_orc = Me.SubTotal_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.CoefProd_orc) Then
-				Me.SetColumnNull(ColumnNames.CoefProd_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CoefProd_orc) Then
 				infoData.CoefProd_orc = Me.CoefProd_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.SalarioBase_orc) Then
-				Me.SetColumnNull(ColumnNames.SalarioBase_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.SalarioBase_orc) Then
 				infoData.SalarioBase_orc = Me.SalarioBase_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.CoefImprod_orc) Then
-				Me.SetColumnNull(ColumnNames.CoefImprod_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CoefImprod_orc) Then
 				infoData.CoefImprod_orc = Me.CoefImprod_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.PrecoImprod_orc) Then
-				Me.SetColumnNull(ColumnNames.PrecoImprod_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PrecoImprod_orc) Then
 				infoData.PrecoImprod_orc = Me.PrecoImprod_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.PrecoUnitProd_orc) Then
-				Me.SetColumnNull(ColumnNames.PrecoUnitProd_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PrecoUnitProd_orc) Then
 				infoData.PrecoUnitProd_orc = Me.PrecoUnitProd_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.Indexado_orc) Then
-				Me.SetColumnNull(ColumnNames.Indexado_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Indexado_orc) Then
 				infoData.Indexado_orc = Me.Indexado_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.Indice_orc) Then
-				Me.SetColumnNull(ColumnNames.Indice_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Indice_orc) Then
 				infoData.Indice_orc = Me.Indice_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.DataIndice_orc) Then
-				Me.SetColumnNull(ColumnNames.DataIndice_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataIndice_orc) Then
 				infoData.DataIndice_orc = Me.DataIndice_orc
 			End If
 			infoData.Calculado_orc = Me.Calculado_orc
-			If Me.IsColumnNull(ColumnNames.CodPes_Orc) Then
-				Me.SetColumnNull(ColumnNames.CodPes_Orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodPes_Orc) Then
 				infoData.CodPes_Orc = Me.CodPes_Orc
 			End If
-			If Me.IsColumnNull(ColumnNames.CalcBDIGeral_orc) Then
-				Me.SetColumnNull(ColumnNames.CalcBDIGeral_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CalcBDIGeral_orc) Then
 				infoData.CalcBDIGeral_orc = Me.CalcBDIGeral_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.Objeto_Orc) Then
-				Me.SetColumnNull(ColumnNames.Objeto_Orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Objeto_Orc) Then
 				infoData.Objeto_Orc = Me.Objeto_Orc
 			End If
-			If Me.IsColumnNull(ColumnNames.TipoFormatacao_orc) Then
-				Me.SetColumnNull(ColumnNames.TipoFormatacao_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.TipoFormatacao_orc) Then
 				infoData.TipoFormatacao_orc = Me.TipoFormatacao_orc
 			End If
-			If Me.IsColumnNull(ColumnNames.PeriodoCronograma_orc) Then
-				Me.SetColumnNull(ColumnNames.PeriodoCronograma_orc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PeriodoCronograma_orc) Then
 				infoData.PeriodoCronograma_orc = Me.PeriodoCronograma_orc
 			End If
 			infoData.ControleFisico_orc = Me.ControleFisico_orc

@@ -2177,15 +2177,11 @@ Public MustInherit Class _PagamentosSI
 					
 						' A null column is left unset on the info object, so the info keeps its
 						' own null state instead of receiving a typed default.
-						If IsColumnNull("DataPgto_psi") Then
-							MyBase.SetColumnNull("DataPgto_psi")
-						Else
+						If Not IsColumnNull("DataPgto_psi") Then
 						objPagamentosSIInfo.DataPgto_psi = DataPgto_psi 
 						End If
 					
-						If IsColumnNull("Valor_psi") Then
-							MyBase.SetColumnNull("Valor_psi")
-						Else
+						If Not IsColumnNull("Valor_psi") Then
 						objPagamentosSIInfo.Valor_psi = Valor_psi 
 						End If
 					
@@ -2195,45 +2191,31 @@ Public MustInherit Class _PagamentosSI
 					
 						objPagamentosSIInfo.Sequencia_psi = Sequencia_psi 
 					
-						If IsColumnNull("Acresc_psi") Then
-							MyBase.SetColumnNull("Acresc_psi")
-						Else
+						If Not IsColumnNull("Acresc_psi") Then
 						objPagamentosSIInfo.Acresc_psi = Acresc_psi 
 						End If
 					
-						If IsColumnNull("CodForn_psi") Then
-							MyBase.SetColumnNull("CodForn_psi")
-						Else
+						If Not IsColumnNull("CodForn_psi") Then
 						objPagamentosSIInfo.CodForn_psi = CodForn_psi 
 						End If
 					
-						If IsColumnNull("Banco_psi") Then
-							MyBase.SetColumnNull("Banco_psi")
-						Else
+						If Not IsColumnNull("Banco_psi") Then
 						objPagamentosSIInfo.Banco_psi = Banco_psi 
 						End If
 					
-						If IsColumnNull("Conta_psi") Then
-							MyBase.SetColumnNull("Conta_psi")
-						Else
+						If Not IsColumnNull("Conta_psi") Then
 						objPagamentosSIInfo.Conta_psi = Conta_psi 
 						End If
 					
-						If IsColumnNull("CategMovFin_psi") Then
-							MyBase.SetColumnNull("CategMovFin_psi")
-						Else
+						If Not IsColumnNull("CategMovFin_psi") Then
 						objPagamentosSIInfo.CategMovFin_psi = CategMovFin_psi 
 						End If
 					
-						If IsColumnNull("CodCont_psi") Then
-							MyBase.SetColumnNull("CodCont_psi")
-						Else
+						If Not IsColumnNull("CodCont_psi") Then
 						objPagamentosSIInfo.CodCont_psi = CodCont_psi 
 						End If
 					
-						If IsColumnNull("NumPedReq_psi") Then
-							MyBase.SetColumnNull("NumPedReq_psi")
-						Else
+						If Not IsColumnNull("NumPedReq_psi") Then
 						objPagamentosSIInfo.NumPedReq_psi = NumPedReq_psi 
 						End If
 					

@@ -2720,9 +2720,7 @@ End Function
 			objInfo.JurosParc_pvf = Me.JurosParc_pvf
 			' When IdHistorico_pvf is NULL, the info keeps its own default for that column instead
 			' of receiving a converted value.
-			If MyBase.IsColumnNull(ColumnNames.IdHistorico_pvf) Then
-				MyBase.SetColumnNull(ColumnNames.IdHistorico_pvf)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.IdHistorico_pvf) Then
 				objInfo.IdHistorico_pvf = Me.IdHistorico_pvf
 			End If
 			objInfo.AmortParc_pvf = Me.AmortParc_pvf

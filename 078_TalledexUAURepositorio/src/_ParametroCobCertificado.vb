@@ -1109,9 +1109,7 @@ Public MustInherit Class _ParametroCobCertificado
 			.DataValidade_pcc = Me.DataValidade_pcc 
 			.Certificado_pcc = Me.Certificado_pcc 
             ' When the password is null, Senha_pcc on the returned info is left at its default.
-            If Me.IsColumnNull("Senha_pcc") Then
-	            Me.SetColumnNull("Senha_pcc")
-			Else 
+            If Not Me.IsColumnNull("Senha_pcc") Then
 			.Senha_pcc = Me.Senha_pcc 
             End If
 			.Tipo_pcc = Me.Tipo_pcc 

@@ -257,125 +257,80 @@ Partial Public MustInherit Class _ParametroCobranca
             objParametroCobrancaInfo.Empresa_pcb = Empresa_pcb
             objParametroCobrancaInfo.Num_pcb = Num_pcb
             ' For a null column the info property is not assigned and keeps its default.
-            ' SetColumnNull acts on this row, whose column is already null, not on the info.
             ' Column names here are literal strings, so renaming a column means changing these as
             ' well as ParametroCobrancaColumnNames.
-            If IsColumnNull("Anexos_pcb") Then
-                SetColumnNull("Anexos_pcb")
-            Else
+            If Not IsColumnNull("Anexos_pcb") Then
                 objParametroCobrancaInfo.Anexos_pcb = Anexos_pcb
             End If
             objParametroCobrancaInfo.Descr_pcb = Descr_pcb
-            If IsColumnNull("NumeroBanco_pcb") Then
-                SetColumnNull("NumeroBanco_pcb")
-            Else
+            If Not IsColumnNull("NumeroBanco_pcb") Then
                 objParametroCobrancaInfo.NumeroBanco_pcb = NumeroBanco_pcb
             End If
             objParametroCobrancaInfo.ContaBanco_pcb = ContaBanco_pcb
             objParametroCobrancaInfo.AtInat_pcb = AtInat_pcb
-            If IsColumnNull("BancoCbc_pcb") Then
-                SetColumnNull("BancoCbc_pcb")
-            Else
+            If Not IsColumnNull("BancoCbc_pcb") Then
                 objParametroCobrancaInfo.BancoCbc_pcb = BancoCbc_pcb
             End If
-            If IsColumnNull("TipoCobrancaCbc_pcb") Then
-                SetColumnNull("TipoCobrancaCbc_pcb")
-            Else
+            If Not IsColumnNull("TipoCobrancaCbc_pcb") Then
                 objParametroCobrancaInfo.TipoCobrancaCbc_pcb = TipoCobrancaCbc_pcb
             End If
-            If IsColumnNull("CarteiraCbc_pcb") Then
-                SetColumnNull("CarteiraCbc_pcb")
-            Else
+            If Not IsColumnNull("CarteiraCbc_pcb") Then
                 objParametroCobrancaInfo.CarteiraCbc_pcb = CarteiraCbc_pcb
             End If
             objParametroCobrancaInfo.UsrCad_pcb = UsrCad_pcb
             objParametroCobrancaInfo.DataCad_pcb = DataCad_pcb
             objParametroCobrancaInfo.CobCompartilhada_pcb = CobCompartilhada_pcb
-            If IsColumnNull("Config01_pcb") Then
-                SetColumnNull("Config01_pcb")
-            Else
+            If Not IsColumnNull("Config01_pcb") Then
                 objParametroCobrancaInfo.Config01_pcb = Config01_pcb
             End If
-            If IsColumnNull("Config02_pcb") Then
-                SetColumnNull("Config02_pcb")
-            Else
+            If Not IsColumnNull("Config02_pcb") Then
                 objParametroCobrancaInfo.Config02_pcb = Config02_pcb
             End If
-            If IsColumnNull("Config03_pcb") Then
-                SetColumnNull("Config03_pcb")
-            Else
+            If Not IsColumnNull("Config03_pcb") Then
                 objParametroCobrancaInfo.Config03_pcb = Config03_pcb
             End If
-            If IsColumnNull("Config04_pcb") Then
-                SetColumnNull("Config04_pcb")
-            Else
+            If Not IsColumnNull("Config04_pcb") Then
                 objParametroCobrancaInfo.Config04_pcb = Config04_pcb
             End If
-            If IsColumnNull("Config05_pcb") Then
-                SetColumnNull("Config05_pcb")
-            Else
+            If Not IsColumnNull("Config05_pcb") Then
                 objParametroCobrancaInfo.Config05_pcb = Config05_pcb
             End If
-            If IsColumnNull("Config06_pcb") Then
-                SetColumnNull("Config06_pcb")
-            Else
+            If Not IsColumnNull("Config06_pcb") Then
                 objParametroCobrancaInfo.Config06_pcb = Config06_pcb
             End If
-            If IsColumnNull("Config07_pcb") Then
-                SetColumnNull("Config07_pcb")
-            Else
+            If Not IsColumnNull("Config07_pcb") Then
                 objParametroCobrancaInfo.Config07_pcb = Config07_pcb
             End If
-            If IsColumnNull("Config08_pcb") Then
-                SetColumnNull("Config08_pcb")
-            Else
+            If Not IsColumnNull("Config08_pcb") Then
                 objParametroCobrancaInfo.Config08_pcb = Config08_pcb
             End If
             objParametroCobrancaInfo.GeraArqAux_pcb = GeraArqAux_pcb
             objParametroCobrancaInfo.ImprimirBoleto_pcb = ImprimirBoleto_pcb
-            If IsColumnNull("NumMensMbl_pcb") Then
-                SetColumnNull("NumMensMbl_pcb")
-            Else
+            If Not IsColumnNull("NumMensMbl_pcb") Then
                 objParametroCobrancaInfo.NumMensMbl_pcb = NumMensMbl_pcb
             End If
-            If IsColumnNull("NumMensImpMbl_pcb") Then
-                SetColumnNull("NumMensImpMbl_pcb")
-            Else
+            If Not IsColumnNull("NumMensImpMbl_pcb") Then
                 objParametroCobrancaInfo.NumMensImpMbl_pcb = NumMensImpMbl_pcb
             End If
-            If IsColumnNull("EmpAlterRemessa_pcb") Then
-                SetColumnNull("EmpAlterRemessa_pcb")
-            Else
+            If Not IsColumnNull("EmpAlterRemessa_pcb") Then
                 objParametroCobrancaInfo.EmpAlterRemessa_pcb = EmpAlterRemessa_pcb
             End If
-            If IsColumnNull("CedenteRemessa_pcb") Then
-                SetColumnNull("CedenteRemessa_pcb")
-            Else
+            If Not IsColumnNull("CedenteRemessa_pcb") Then
                 objParametroCobrancaInfo.CedenteRemessa_pcb = CedenteRemessa_pcb
             End If
-            If IsColumnNull("Config09_pcb") Then
-                SetColumnNull("Config09_pcb")
-            Else
+            If Not IsColumnNull("Config09_pcb") Then
                 objParametroCobrancaInfo.Config09_pcb = Config09_pcb
             End If
-            If IsColumnNull("Config10_pcb") Then
-                SetColumnNull("Config10_pcb")
-            Else
+            If Not IsColumnNull("Config10_pcb") Then
                 objParametroCobrancaInfo.Config10_pcb = Config10_pcb
             End If
-            If IsColumnNull("Config11_pcb") Then
-                SetColumnNull("Config11_pcb")
-            Else
+            If Not IsColumnNull("Config11_pcb") Then
                 objParametroCobrancaInfo.Config11_pcb = Config11_pcb
             End If
-            If IsColumnNull("Config12_pcb") Then
-                SetColumnNull("Config12_pcb")
-            Else
+            If Not IsColumnNull("Config12_pcb") Then
                 objParametroCobrancaInfo.Config12_pcb = Config12_pcb
             End If
-            If IsColumnNull("UsarIntermediarioDigital_pcb") Then
-                SetColumnNull("UsarIntermediarioDigital_pcb")
-            Else
+            If Not IsColumnNull("UsarIntermediarioDigital_pcb") Then
                 objParametroCobrancaInfo.UsarIntermediarioDigital_pcb = UsarIntermediarioDigital_pcb
             End If
             objParametroCobrancaInfo.BoletoHibrido_pcb = BoletoHibrido_pcb

@@ -2532,81 +2532,51 @@ Public MustInherit Class _ParametroFolha
         ' that case a blank info object is returned.
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objInfo.Num_parF = Me.Num_parF
-            If MyBase.IsColumnNull("DescIRDep_parF") Then
-                MyBase.SetColumnNull("DescIRDep_parF")
-            Else
+            If Not MyBase.IsColumnNull("DescIRDep_parF") Then
                 objInfo.DescIRDep_parF = Me.DescIRDep_parF
             End If
-            If MyBase.IsColumnNull("IsencaoIR_parF") Then
-                MyBase.SetColumnNull("IsencaoIR_parF")
-            Else
+            If Not MyBase.IsColumnNull("IsencaoIR_parF") Then
                 objInfo.IsencaoIR_parF = Me.IsencaoIR_parF
             End If
-            If MyBase.IsColumnNull("AbonoSal_parF") Then
-                MyBase.SetColumnNull("AbonoSal_parF")
-            Else
+            If Not MyBase.IsColumnNull("AbonoSal_parF") Then
                 objInfo.AbonoSal_parF = Me.AbonoSal_parF
             End If
-            If MyBase.IsColumnNull("PisoAbono_parF") Then
-                MyBase.SetColumnNull("PisoAbono_parF")
-            Else
+            If Not MyBase.IsColumnNull("PisoAbono_parF") Then
                 objInfo.PisoAbono_parF = Me.PisoAbono_parF
             End If
-            If MyBase.IsColumnNull("MenorNota_parF") Then
-                MyBase.SetColumnNull("MenorNota_parF")
-            Else
+            If Not MyBase.IsColumnNull("MenorNota_parF") Then
                 objInfo.MenorNota_parF = Me.MenorNota_parF
             End If
-            If MyBase.IsColumnNull("PisoSal_parF") Then
-                MyBase.SetColumnNull("PisoSal_parF")
-            Else
+            If Not MyBase.IsColumnNull("PisoSal_parF") Then
                 objInfo.PisoSal_parF = Me.PisoSal_parF
             End If
-            If MyBase.IsColumnNull("SalFamMin_parF") Then
-                MyBase.SetColumnNull("SalFamMin_parF")
-            Else
+            If Not MyBase.IsColumnNull("SalFamMin_parF") Then
                 objInfo.SalFamMin_parF = Me.SalFamMin_parF
             End If
-            If MyBase.IsColumnNull("BaseFamMin_parF") Then
-                MyBase.SetColumnNull("BaseFamMin_parF")
-            Else
+            If Not MyBase.IsColumnNull("BaseFamMin_parF") Then
                 objInfo.BaseFamMin_parF = Me.BaseFamMin_parF
             End If
-            If MyBase.IsColumnNull("SalFamMax_parF") Then
-                MyBase.SetColumnNull("SalFamMax_parF")
-            Else
+            If Not MyBase.IsColumnNull("SalFamMax_parF") Then
                 objInfo.SalFamMax_parF = Me.SalFamMax_parF
             End If
-            If MyBase.IsColumnNull("BaseFamMax_parF") Then
-                MyBase.SetColumnNull("BaseFamMax_parF")
-            Else
+            If Not MyBase.IsColumnNull("BaseFamMax_parF") Then
                 objInfo.BaseFamMax_parF = Me.BaseFamMax_parF
             End If
             ' Like the key, TipoBaseIrrf_ParF is copied with no null check.
             objInfo.TipoBaseIrrf_ParF = Me.TipoBaseIrrf_ParF
-            If MyBase.IsColumnNull("Anexos_parF") Then
-                MyBase.SetColumnNull("Anexos_parF")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_parF") Then
                 objInfo.Anexos_parF = Me.Anexos_parF
             End If
-            If MyBase.IsColumnNull("IndFeriasDifRescisao_parF") Then
-                MyBase.SetColumnNull("IndFeriasDifRescisao_parF")
-            Else
+            If Not MyBase.IsColumnNull("IndFeriasDifRescisao_parF") Then
                 objInfo.IndFeriasDifRescisao_parF = Me.IndFeriasDifRescisao_parF
             End If
-            If MyBase.IsColumnNull("FeriasSequencia_ParF") Then
-                MyBase.SetColumnNull("FeriasSequencia_ParF")
-            Else
+            If Not MyBase.IsColumnNull("FeriasSequencia_ParF") Then
                 objInfo.FeriasSequencia_ParF = Me.FeriasSequencia_ParF
             End If
-            If MyBase.IsColumnNull("DiasAfastPerdaFerias_parF") Then
-                MyBase.SetColumnNull("DiasAfastPerdaFerias_parF")
-            Else
+            If Not MyBase.IsColumnNull("DiasAfastPerdaFerias_parF") Then
                 objInfo.DiasAfastPerdaFerias_parF = Me.DiasAfastPerdaFerias_parF
             End If
-            If MyBase.IsColumnNull("VersaoESocial_parF") Then
-                MyBase.SetColumnNull("VersaoESocial_parF")
-            Else
+            If Not MyBase.IsColumnNull("VersaoESocial_parF") Then
                 objInfo.VersaoESocial_parF = Me.VersaoESocial_parF
             End If
         End If

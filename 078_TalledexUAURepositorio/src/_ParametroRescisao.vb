@@ -2661,116 +2661,79 @@ Public MustInherit Class _ParametroRescisao
 
             objParametroRescisaoInfo.NumCapRH_pRes = NumCapRH_pRes
             objParametroRescisaoInfo.Num_pRes = Num_pRes
-            ' When the column is null, the info field is left unset; SetColumnNull here acts on
-            ' this entity's row, not on the info object. Each column below follows the same
-            ' pattern.
-            If IsColumnNull(ColumnNames.RemuneracaoComMedia_pRes) Then
-                Me.SetColumnNull(ColumnNames.RemuneracaoComMedia_pRes)
-            Else
+            ' When the column is null, the info field is left unset. Each column below follows the
+            ' same pattern.
+            If Not IsColumnNull(ColumnNames.RemuneracaoComMedia_pRes) Then
                 objParametroRescisaoInfo.RemuneracaoComMedia_pRes = RemuneracaoComMedia_pRes
             End If
 
-            If IsColumnNull(ColumnNames.AvisoPrevioTempoServ_pRes) Then
-                Me.SetColumnNull(ColumnNames.AvisoPrevioTempoServ_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.AvisoPrevioTempoServ_pRes) Then
                 objParametroRescisaoInfo.AvisoPrevioTempoServ_pRes = AvisoPrevioTempoServ_pRes
             End If
 
-            If IsColumnNull(ColumnNames.MediasSeparadas_pRes) Then
-                Me.SetColumnNull(ColumnNames.MediasSeparadas_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.MediasSeparadas_pRes) Then
                 objParametroRescisaoInfo.MediasSeparadas_pRes = MediasSeparadas_pRes
             End If
 
-            If IsColumnNull(ColumnNames.DescontaFaltasFerias_pRes) Then
-                Me.SetColumnNull(ColumnNames.DescontaFaltasFerias_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.DescontaFaltasFerias_pRes) Then
                 objParametroRescisaoInfo.DescontaFaltasFerias_pRes = DescontaFaltasFerias_pRes
             End If
 
-            If IsColumnNull(ColumnNames.DescontaFaltasDecTerc_pRes) Then
-                Me.SetColumnNull(ColumnNames.DescontaFaltasDecTerc_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.DescontaFaltasDecTerc_pRes) Then
                 objParametroRescisaoInfo.DescontaFaltasDecTerc_pRes = DescontaFaltasDecTerc_pRes
             End If
 
-            If IsColumnNull(ColumnNames.CulpaReciproca_pRes) Then
-                Me.SetColumnNull(ColumnNames.CulpaReciproca_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.CulpaReciproca_pRes) Then
                 objParametroRescisaoInfo.CulpaReciproca_pRes = CulpaReciproca_pRes
             End If
 
-            If IsColumnNull(ColumnNames.PorcCulpaReciproca_pRes) Then
-                Me.SetColumnNull(ColumnNames.PorcCulpaReciproca_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.PorcCulpaReciproca_pRes) Then
                 objParametroRescisaoInfo.PorcCulpaReciproca_pRes = PorcCulpaReciproca_pRes
             End If
 
-            If IsColumnNull(ColumnNames.SemValor_pRes) Then
-                Me.SetColumnNull(ColumnNames.SemValor_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.SemValor_pRes) Then
                 objParametroRescisaoInfo.SemValor_pRes = SemValor_pRes
             End If
 
-            If IsColumnNull(ColumnNames.AvisoPrevioSemMedias_pRes) Then
-                Me.SetColumnNull(ColumnNames.AvisoPrevioSemMedias_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.AvisoPrevioSemMedias_pRes) Then
                 objParametroRescisaoInfo.AvisoPrevioSemMedias_pRes = AvisoPrevioSemMedias_pRes
             End If
 
-            If IsColumnNull(ColumnNames.MultaIdeniza_pRes) Then
-                Me.SetColumnNull(ColumnNames.MultaIdeniza_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.MultaIdeniza_pRes) Then
                 objParametroRescisaoInfo.MultaIdeniza_pRes = MultaIdeniza_pRes
             End If
 
-            If IsColumnNull(ColumnNames.DataDispensaAviso_pRes) Then
-                Me.SetColumnNull(ColumnNames.DataDispensaAviso_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.DataDispensaAviso_pRes) Then
                 objParametroRescisaoInfo.DataDispensaAviso_pRes = DataDispensaAviso_pRes
             End If
 
-            If IsColumnNull(ColumnNames.MediasDsrSeparada_pRes) Then
-                Me.SetColumnNull(ColumnNames.MediasDsrSeparada_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.MediasDsrSeparada_pRes) Then
                 objParametroRescisaoInfo.MediasDsrSeparada_pRes = MediasDsrSeparada_pRes
             End If
 
-            If IsColumnNull(ColumnNames.AvisoPrevioDescIndeniza_pRes) Then
-                Me.SetColumnNull(ColumnNames.AvisoPrevioDescIndeniza_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.AvisoPrevioDescIndeniza_pRes) Then
                 objParametroRescisaoInfo.AvisoPrevioDescIndeniza_pRes = AvisoPrevioDescIndeniza_pRes
             End If
 
             ' This column is read without a null check, unlike the columns around it.
             objParametroRescisaoInfo.SabadoDiaUtil_pRes = SabadoDiaUtil_pRes
-            If IsColumnNull(ColumnNames.ParamDataAvisoSind_pRes) Then
-                Me.SetColumnNull(ColumnNames.ParamDataAvisoSind_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.ParamDataAvisoSind_pRes) Then
                 objParametroRescisaoInfo.ParamDataAvisoSind_pRes = ParamDataAvisoSind_pRes
             End If
 
-            If IsColumnNull(ColumnNames.ValorMediasAvisoPrevio_pRes) Then
-                Me.SetColumnNull(ColumnNames.ValorMediasAvisoPrevio_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.ValorMediasAvisoPrevio_pRes) Then
                 objParametroRescisaoInfo.ValorMediasAvisoPrevio_pRes = ValorMediasAvisoPrevio_pRes
             End If
 
-            If IsColumnNull(ColumnNames.QtdeMesesAvisoPrevio_pRes) Then
-                Me.SetColumnNull(ColumnNames.QtdeMesesAvisoPrevio_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.QtdeMesesAvisoPrevio_pRes) Then
                 objParametroRescisaoInfo.QtdeMesesAvisoPrevio_pRes = QtdeMesesAvisoPrevio_pRes
             End If
 
-            If IsColumnNull(ColumnNames.MediasAvisoPrevioSeparado_pRes) Then
-                Me.SetColumnNull(ColumnNames.MediasAvisoPrevioSeparado_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.MediasAvisoPrevioSeparado_pRes) Then
                 objParametroRescisaoInfo.MediasAvisoPrevioSeparado_pRes = MediasAvisoPrevioSeparado_pRes
             End If
 
-            If IsColumnNull(ColumnNames.MotDesligamento_pRes) Then
-                Me.SetColumnNull(ColumnNames.MotDesligamento_pRes)
-            Else
+            If Not IsColumnNull(ColumnNames.MotDesligamento_pRes) Then
                 objParametroRescisaoInfo.MotDesligamento_pRes = MotDesligamento_pRes
             End If
 

@@ -1450,9 +1450,7 @@ Public MustInherit Class _ParametrosProjContrato
             objParmsProjInfo.NumPgto_parcont = Me.NumPgto_parcont
             objParmsProjInfo.TipoVencPgto_parcont = Me.TipoVencPgto_parcont
 			' When NumDiasPgto_parcont is null, the Info's value is left unassigned.
-			If Me.IsColumnNull("NumDiasPgto_parcont") Then
-				Me.SetColumnNull("NumDiasPgto_parcont")
-			Else
+			If Not Me.IsColumnNull("NumDiasPgto_parcont") Then
 				objParmsProjInfo.NumDiasPgto_parcont = Me.NumDiasPgto_parcont
 			End If
 		End If

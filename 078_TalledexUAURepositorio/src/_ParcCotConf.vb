@@ -1620,15 +1620,11 @@ Public Function GetInfoData () As ParcCotConfInfo
 		objParcCotConfInfo.Parcela_parc = Parcela_parc
 		
 		' For a null column the info field keeps its default value.
-		If MyBase.IsColumnNull("Dtvenc_parc") Then
-			Me.SetColumnNull("Dtvenc_parc")
-		Else
+		If Not MyBase.IsColumnNull("Dtvenc_parc") Then
 			objParcCotConfInfo.Dtvenc_parc = Dtvenc_parc
 		End If
 
-   		If MyBase.IsColumnNull("ValorVenc_parc") Then
-			Me.SetColumnNull("ValorVenc_parc")
-		Else
+   		If Not MyBase.IsColumnNull("ValorVenc_parc") Then
 			objParcCotConfInfo.ValorVenc_parc = ValorVenc_parc
 		End If
 

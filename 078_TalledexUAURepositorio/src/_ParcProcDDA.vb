@@ -852,21 +852,15 @@ End	Sub
 		' unset on Data.
 		If	Not	Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 		Data.[Id_pdda] = [Id_pdda]
-		If IsColumnNull(ColumnNames.IdTdda_pdda) Then
-			Me.SetColumnNull(ColumnNames.IdTdda_pdda)
-		Else
+		If Not IsColumnNull(ColumnNames.IdTdda_pdda) Then
 			Data.IdTdda_pdda = [IdTdda_pdda]
 		End	If
 		Data.Empresa_pdda = [Empresa_pdda]
 		Data.[Obra_pdda] = [Obra_pdda]
-		If IsColumnNull(ColumnNames.NumProc_pdda) Then
-			Me.SetColumnNull(ColumnNames.NumProc_pdda)
-		Else
+		If Not IsColumnNull(ColumnNames.NumProc_pdda) Then
 			Data.NumProc_pdda = [NumProc_pdda]
 		End	If
-		If IsColumnNull(ColumnNames.NumParc_pdda) Then
-			Me.SetColumnNull(ColumnNames.NumParc_pdda)
-		Else
+		If Not IsColumnNull(ColumnNames.NumParc_pdda) Then
 			Data.NumParc_pdda = [NumParc_pdda]
 		End	If
 		End	If

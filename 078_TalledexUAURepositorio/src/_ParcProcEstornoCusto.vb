@@ -914,9 +914,7 @@ Public MustInherit Class _ParcProcEstornoCusto
 				info.ValorParc_pest = Me.ValorParc_pest
 			' When the name is NULL it is not assigned, so info keeps its own default for
 			' ChqNome_pest.
-			If MyBase.IsColumnNull("ChqNome_pest") Then
-				MyBase.SetColumnNull("ChqNome_pest")
-			Else
+			If Not MyBase.IsColumnNull("ChqNome_pest") Then
 				info.ChqNome_pest = Me.ChqNome_pest
 			End If
 				info.AcrescParc_pest = Me.AcrescParc_pest

@@ -270,112 +270,70 @@ Partial Public MustInherit Class _ParcProcIntegracao
             ' A null column leaves the matching info property unassigned, so the info does not
             ' receive a value for it. Column names here are string literals rather than
             ' ColumnNames, so renaming a column means updating both places.
-            If Me.IsColumnNull("ObsPag_Proc") Then
-                Me.SetColumnNull("ObsPag_Proc")
-            Else
+            If Not Me.IsColumnNull("ObsPag_Proc") Then
                 objParcProcIntegracaoInfo.ObsPag_Proc = Me.ObsPag_Proc
             End If
-            If Me.IsColumnNull("ObsEntreg_Proc") Then
-                Me.SetColumnNull("ObsEntreg_Proc")
-            Else
+            If Not Me.IsColumnNull("ObsEntreg_Proc") Then
                 objParcProcIntegracaoInfo.ObsEntreg_Proc = Me.ObsEntreg_Proc
             End If
             ' ObraFisc_Proc is read without a null check, as in AddNew, so the two methods
             ' treat the same columns as always present.
             objParcProcIntegracaoInfo.ObraFisc_Proc = Me.ObraFisc_Proc
-            If Me.IsColumnNull("EndEntr_Proc") Then
-                Me.SetColumnNull("EndEntr_Proc")
-            Else
+            If Not Me.IsColumnNull("EndEntr_Proc") Then
                 objParcProcIntegracaoInfo.EndEntr_Proc = Me.EndEntr_Proc
             End If
-            If Me.IsColumnNull("EndPag_Proc") Then
-                Me.SetColumnNull("EndPag_Proc")
-            Else
+            If Not Me.IsColumnNull("EndPag_Proc") Then
                 objParcProcIntegracaoInfo.EndPag_Proc = Me.EndPag_Proc
             End If
-            If Me.IsColumnNull("HistLanc_Proc") Then
-                Me.SetColumnNull("HistLanc_Proc")
-            Else
+            If Not Me.IsColumnNull("HistLanc_Proc") Then
                 objParcProcIntegracaoInfo.HistLanc_Proc = Me.HistLanc_Proc
             End If
-            If Me.IsColumnNull("CategMovFin_Proc") Then
-                Me.SetColumnNull("CategMovFin_Proc")
-            Else
+            If Not Me.IsColumnNull("CategMovFin_Proc") Then
                 objParcProcIntegracaoInfo.CategMovFin_Proc = Me.CategMovFin_Proc
             End If
-            If Me.IsColumnNull("HistLancPago_Proc") Then
-                Me.SetColumnNull("HistLancPago_Proc")
-            Else
+            If Not Me.IsColumnNull("HistLancPago_Proc") Then
                 objParcProcIntegracaoInfo.HistLancPago_Proc = Me.HistLancPago_Proc
             End If
-            If Me.IsColumnNull("UsrConfDt_Proc") Then
-                Me.SetColumnNull("UsrConfDt_Proc")
-            Else
+            If Not Me.IsColumnNull("UsrConfDt_Proc") Then
                 objParcProcIntegracaoInfo.UsrConfDt_Proc = Me.UsrConfDt_Proc
             End If
-            If Me.IsColumnNull("UsrConfVl_Proc") Then
-                Me.SetColumnNull("UsrConfVl_Proc")
-            Else
+            If Not Me.IsColumnNull("UsrConfVl_Proc") Then
                 objParcProcIntegracaoInfo.UsrConfVl_Proc = Me.UsrConfVl_Proc
             End If
-            If Me.IsColumnNull("UsrConfQdade_Proc") Then
-                Me.SetColumnNull("UsrConfQdade_Proc")
-            Else
+            If Not Me.IsColumnNull("UsrConfQdade_Proc") Then
                 objParcProcIntegracaoInfo.UsrConfQdade_Proc = Me.UsrConfQdade_Proc
             End If
-            If Me.IsColumnNull("Banco_Proc") Then
-                Me.SetColumnNull("Banco_Proc")
-            Else
+            If Not Me.IsColumnNull("Banco_Proc") Then
                 objParcProcIntegracaoInfo.Banco_Proc = Me.Banco_Proc
             End If
-            If Me.IsColumnNull("Conta_Proc") Then
-                Me.SetColumnNull("Conta_Proc")
-            Else
+            If Not Me.IsColumnNull("Conta_Proc") Then
                 objParcProcIntegracaoInfo.Conta_Proc = Me.Conta_Proc
             End If
-            If Me.IsColumnNull("TipoChq_Proc") Then
-                Me.SetColumnNull("TipoChq_Proc")
-            Else
+            If Not Me.IsColumnNull("TipoChq_Proc") Then
                 objParcProcIntegracaoInfo.TipoChq_Proc = Me.TipoChq_Proc
             End If
-            If Me.IsColumnNull("EspecieDoc_proc") Then
-                Me.SetColumnNull("EspecieDoc_proc")
-            Else
+            If Not Me.IsColumnNull("EspecieDoc_proc") Then
                 objParcProcIntegracaoInfo.EspecieDoc_proc = Me.EspecieDoc_proc
             End If
-            If Me.IsColumnNull("FormaPgto_proc") Then
-                Me.SetColumnNull("FormaPgto_proc")
-            Else
+            If Not Me.IsColumnNull("FormaPgto_proc") Then
                 objParcProcIntegracaoInfo.FormaPgto_proc = Me.FormaPgto_proc
             End If
-            If Me.IsColumnNull("TipoPgto_proc") Then
-                Me.SetColumnNull("TipoPgto_proc")
-            Else
+            If Not Me.IsColumnNull("TipoPgto_proc") Then
                 objParcProcIntegracaoInfo.TipoPgto_proc = Me.TipoPgto_proc
             End If
-            If Me.IsColumnNull("CodigoBarra_proc") Then
-                Me.SetColumnNull("CodigoBarra_proc")
-            Else
+            If Not Me.IsColumnNull("CodigoBarra_proc") Then
                 objParcProcIntegracaoInfo.CodigoBarra_proc = Me.CodigoBarra_proc
             End If
-            If Me.IsColumnNull("ConvenioConta_Proc") Then
-                Me.SetColumnNull("ConvenioConta_Proc")
-            Else
+            If Not Me.IsColumnNull("ConvenioConta_Proc") Then
                 objParcProcIntegracaoInfo.ConvenioConta_Proc = Me.ConvenioConta_Proc
             End If
-            If Me.IsColumnNull("CodPesNovoBeneficiario_proc") Then
-                Me.SetColumnNull("CodPesNovoBeneficiario_proc")
-            Else
+            If Not Me.IsColumnNull("CodPesNovoBeneficiario_proc") Then
                 objParcProcIntegracaoInfo.CodPesNovoBeneficiario_proc = Me.CodPesNovoBeneficiario_proc
             End If
-            If Me.IsColumnNull("PixCopiaCola_proc") Then
-                Me.SetColumnNull("PixCopiaCola_proc")
-            Else
+            If Not Me.IsColumnNull("PixCopiaCola_proc") Then
                 objParcProcIntegracaoInfo.PixCopiaCola_proc = Me.PixCopiaCola_proc
             End If
-            If Me.IsColumnNull("PixTxid_proc") Then
-                Me.SetColumnNull("PixTxid_proc")
-            Else
+            If Not Me.IsColumnNull("PixTxid_proc") Then
                 objParcProcIntegracaoInfo.PixTxid_proc = Me.PixTxid_proc
             End If
         End If

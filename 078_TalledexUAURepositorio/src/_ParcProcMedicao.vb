@@ -2136,51 +2136,35 @@ Public MustInherit Class _ParcProcMedicao
 
             ' Nullable columns are copied into the info only when they are not NULL. Otherwise the
             ' info's own value for that column is left as it was.
-            If Me.IsColumnNull(ColumnNames.DtVencParc_Proc) Then
-                Me.SetColumnNull(ColumnNames.DtVencParc_Proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtVencParc_Proc) Then
                 objInfoData.DtVencParc_Proc = Me.DtVencParc_Proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.DtPagParc_Proc) Then
-                Me.SetColumnNull(ColumnNames.DtPagParc_Proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtPagParc_Proc) Then
                 objInfoData.DtPagParc_Proc = Me.DtPagParc_Proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.ChqNome_Proc) Then
-                Me.SetColumnNull(ColumnNames.ChqNome_Proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ChqNome_Proc) Then
                 objInfoData.ChqNome_Proc = Me.ChqNome_Proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.ValorParc_Proc) Then
-                Me.SetColumnNull(ColumnNames.ValorParc_Proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ValorParc_Proc) Then
                 objInfoData.ValorParc_Proc = Me.ValorParc_Proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.AcrescParc_Proc) Then
-                Me.SetColumnNull(ColumnNames.AcrescParc_Proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.AcrescParc_Proc) Then
                 objInfoData.AcrescParc_Proc = Me.AcrescParc_Proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.DescParc_Proc) Then
-                Me.SetColumnNull(ColumnNames.DescParc_Proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DescParc_Proc) Then
                 objInfoData.DescParc_Proc = Me.DescParc_Proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.Status_proc) Then
-                Me.SetColumnNull(ColumnNames.Status_proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Status_proc) Then
                 objInfoData.Status_proc = Me.Status_proc
             End If
 
-            If Me.IsColumnNull(ColumnNames.Tipo_proc) Then
-                Me.SetColumnNull(ColumnNames.Tipo_proc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_proc) Then
                 objInfoData.Tipo_proc = Me.Tipo_proc
             End If
         End If

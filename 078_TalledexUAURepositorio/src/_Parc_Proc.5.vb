@@ -25,262 +25,162 @@ Partial Public MustInherit Class _Parc_Proc
             __Info.NumParc_Proc = Me.NumParc_Proc
             ' Each remaining column follows the same pattern. A null column leaves its Info member
             ' unassigned, and the typed getter is reached only once the column is known to be
-            ' non-null. The string passed to IsColumnNull and SetColumnNull must match the column
-            ' name exactly, including case, as listed in Parc_ProcColumnNames.
-            If IsColumnNull("DtVencParc_Proc") Then
-                SetColumnNull("DtVencParc_Proc")
-            Else
+            ' non-null. The string passed to IsColumnNull must match the column name exactly,
+            ' including case, as listed in Parc_ProcColumnNames.
+            If Not IsColumnNull("DtVencParc_Proc") Then
                 __Info.DtVencParc_Proc = Me.DtVencParc_Proc
             End If
-            If IsColumnNull("DtPagParc_Proc") Then
-                SetColumnNull("DtPagParc_Proc")
-            Else
+            If Not IsColumnNull("DtPagParc_Proc") Then
                 __Info.DtPagParc_Proc = Me.DtPagParc_Proc
             End If
-            If IsColumnNull("ValorParc_Proc") Then
-                SetColumnNull("ValorParc_Proc")
-            Else
+            If Not IsColumnNull("ValorParc_Proc") Then
                 __Info.ValorParc_Proc = Me.ValorParc_Proc
             End If
-            If IsColumnNull("ProvParc_Proc") Then
-                SetColumnNull("ProvParc_Proc")
-            Else
+            If Not IsColumnNull("ProvParc_Proc") Then
                 __Info.ProvParc_Proc = Me.ProvParc_Proc
             End If
-            If IsColumnNull("VlDocFisc_Proc") Then
-                SetColumnNull("VlDocFisc_Proc")
-            Else
+            If Not IsColumnNull("VlDocFisc_Proc") Then
                 __Info.VlDocFisc_Proc = Me.VlDocFisc_Proc
             End If
-            If IsColumnNull("StatusParc_proc") Then
-                SetColumnNull("StatusParc_proc")
-            Else
+            If Not IsColumnNull("StatusParc_proc") Then
                 __Info.StatusParc_proc = Me.StatusParc_proc
             End If
-            If IsColumnNull("BanContParc_proc") Then
-                SetColumnNull("BanContParc_proc")
-            Else
+            If Not IsColumnNull("BanContParc_proc") Then
                 __Info.BanContParc_proc = Me.BanContParc_proc
             End If
-            If IsColumnNull("Conta_Proc") Then
-                SetColumnNull("Conta_Proc")
-            Else
+            If Not IsColumnNull("Conta_Proc") Then
                 __Info.Conta_Proc = Me.Conta_Proc
             End If
-            If IsColumnNull("TipopagParc_proc") Then
-                SetColumnNull("TipopagParc_proc")
-            Else
+            If Not IsColumnNull("TipopagParc_proc") Then
                 __Info.TipopagParc_proc = Me.TipopagParc_proc
             End If
-            If IsColumnNull("PrioParc_Proc") Then
-                SetColumnNull("PrioParc_Proc")
-            Else
+            If Not IsColumnNull("PrioParc_Proc") Then
                 __Info.PrioParc_Proc = Me.PrioParc_Proc
             End If
-            If IsColumnNull("UsrConfDt_Proc") Then
-                SetColumnNull("UsrConfDt_Proc")
-            Else
+            If Not IsColumnNull("UsrConfDt_Proc") Then
                 __Info.UsrConfDt_Proc = Me.UsrConfDt_Proc
             End If
-            If IsColumnNull("UsrConfVl_Proc") Then
-                SetColumnNull("UsrConfVl_Proc")
-            Else
+            If Not IsColumnNull("UsrConfVl_Proc") Then
                 __Info.UsrConfVl_Proc = Me.UsrConfVl_Proc
             End If
-            If IsColumnNull("UsrConfQdade_Proc") Then
-                SetColumnNull("UsrConfQdade_Proc")
-            Else
+            If Not IsColumnNull("UsrConfQdade_Proc") Then
                 __Info.UsrConfQdade_Proc = Me.UsrConfQdade_Proc
             End If
-            If IsColumnNull("UsrConfEmiss_Proc") Then
-                SetColumnNull("UsrConfEmiss_Proc")
-            Else
+            If Not IsColumnNull("UsrConfEmiss_Proc") Then
                 __Info.UsrConfEmiss_Proc = Me.UsrConfEmiss_Proc
             End If
-            If IsColumnNull("Conf_Proc") Then
-                SetColumnNull("Conf_Proc")
-            Else
+            If Not IsColumnNull("Conf_Proc") Then
                 __Info.Conf_Proc = Me.Conf_Proc
             End If
-            If IsColumnNull("ConfEmissao_Proc") Then
-                SetColumnNull("ConfEmissao_Proc")
-            Else
+            If Not IsColumnNull("ConfEmissao_Proc") Then
                 __Info.ConfEmissao_Proc = Me.ConfEmissao_Proc
             End If
-            If IsColumnNull("TipoChq_Proc") Then
-                SetColumnNull("TipoChq_Proc")
-            Else
+            If Not IsColumnNull("TipoChq_Proc") Then
                 __Info.TipoChq_Proc = Me.TipoChq_Proc
             End If
-            If IsColumnNull("ChqNome_Proc") Then
-                SetColumnNull("ChqNome_Proc")
-            Else
+            If Not IsColumnNull("ChqNome_Proc") Then
                 __Info.ChqNome_Proc = Me.ChqNome_Proc
             End If
-            If IsColumnNull("AcrescParc_Proc") Then
-                SetColumnNull("AcrescParc_Proc")
-            Else
+            If Not IsColumnNull("AcrescParc_Proc") Then
                 __Info.AcrescParc_Proc = Me.AcrescParc_Proc
             End If
-            If IsColumnNull("DescParc_Proc") Then
-                SetColumnNull("DescParc_Proc")
-            Else
+            If Not IsColumnNull("DescParc_Proc") Then
                 __Info.DescParc_Proc = Me.DescParc_Proc
             End If
             ' DocEntreg_Proc sits among the optional columns but, like the key columns, is copied
             ' without a null test.
             __Info.DocEntreg_Proc = Me.DocEntreg_Proc
-            If IsColumnNull("DataConfDt_Proc") Then
-                SetColumnNull("DataConfDt_Proc")
-            Else
+            If Not IsColumnNull("DataConfDt_Proc") Then
                 __Info.DataConfDt_Proc = Me.DataConfDt_Proc
             End If
-            If IsColumnNull("DataConfVl_Proc") Then
-                SetColumnNull("DataConfVl_Proc")
-            Else
+            If Not IsColumnNull("DataConfVl_Proc") Then
                 __Info.DataConfVl_Proc = Me.DataConfVl_Proc
             End If
-            If IsColumnNull("DataConfQdade_Proc") Then
-                SetColumnNull("DataConfQdade_Proc")
-            Else
+            If Not IsColumnNull("DataConfQdade_Proc") Then
                 __Info.DataConfQdade_Proc = Me.DataConfQdade_Proc
             End If
-            If IsColumnNull("CodigoBarra_Proc") Then
-                SetColumnNull("CodigoBarra_Proc")
-            Else
+            If Not IsColumnNull("CodigoBarra_Proc") Then
                 __Info.CodigoBarra_Proc = Me.CodigoBarra_Proc
             End If
-            If IsColumnNull("StatusBoleto_Proc") Then
-                SetColumnNull("StatusBoleto_Proc")
-            Else
+            If Not IsColumnNull("StatusBoleto_Proc") Then
                 __Info.StatusBoleto_Proc = Me.StatusBoleto_Proc
             End If
-            If IsColumnNull("Grupo_Proc") Then
-                SetColumnNull("Grupo_Proc")
-            Else
+            If Not IsColumnNull("Grupo_Proc") Then
                 __Info.Grupo_Proc = Me.Grupo_Proc
             End If
-            If IsColumnNull("DocFiscal_Proc") Then
-                SetColumnNull("DocFiscal_Proc")
-            Else
+            If Not IsColumnNull("DocFiscal_Proc") Then
                 __Info.DocFiscal_Proc = Me.DocFiscal_Proc
             End If
-            If IsColumnNull("ObsPag_Proc") Then
-                SetColumnNull("ObsPag_Proc")
-            Else
+            If Not IsColumnNull("ObsPag_Proc") Then
                 __Info.ObsPag_Proc = Me.ObsPag_Proc
             End If
-            If IsColumnNull("ObsEntreg_Proc") Then
-                SetColumnNull("ObsEntreg_Proc")
-            Else
+            If Not IsColumnNull("ObsEntreg_Proc") Then
                 __Info.ObsEntreg_Proc = Me.ObsEntreg_Proc
             End If
-            If IsColumnNull("DtDocFisc_Proc") Then
-                SetColumnNull("DtDocFisc_Proc")
-            Else
+            If Not IsColumnNull("DtDocFisc_Proc") Then
                 __Info.DtDocFisc_Proc = Me.DtDocFisc_Proc
             End If
-            If IsColumnNull("DtEnvio_Proc") Then
-                SetColumnNull("DtEnvio_Proc")
-            Else
+            If Not IsColumnNull("DtEnvio_Proc") Then
                 __Info.DtEnvio_Proc = Me.DtEnvio_Proc
             End If
-            If IsColumnNull("AgCedente_Proc") Then
-                SetColumnNull("AgCedente_Proc")
-            Else
+            If Not IsColumnNull("AgCedente_Proc") Then
                 __Info.AgCedente_Proc = Me.AgCedente_Proc
             End If
-            If IsColumnNull("CodigoCedente_Proc") Then
-                SetColumnNull("CodigoCedente_Proc")
-            Else
+            If Not IsColumnNull("CodigoCedente_Proc") Then
                 __Info.CodigoCedente_Proc = Me.CodigoCedente_Proc
             End If
-            If IsColumnNull("NossoNumero_Proc") Then
-                SetColumnNull("NossoNumero_Proc")
-            Else
+            If Not IsColumnNull("NossoNumero_Proc") Then
                 __Info.NossoNumero_Proc = Me.NossoNumero_Proc
             End If
-            If IsColumnNull("ObraFisc_Proc") Then
-                SetColumnNull("ObraFisc_Proc")
-            Else
+            If Not IsColumnNull("ObraFisc_Proc") Then
                 __Info.ObraFisc_Proc = Me.ObraFisc_Proc
             End If
-            If IsColumnNull("EndEntr_Proc") Then
-                SetColumnNull("EndEntr_Proc")
-            Else
+            If Not IsColumnNull("EndEntr_Proc") Then
                 __Info.EndEntr_Proc = Me.EndEntr_Proc
             End If
-            If IsColumnNull("EndPag_Proc") Then
-                SetColumnNull("EndPag_Proc")
-            Else
+            If Not IsColumnNull("EndPag_Proc") Then
                 __Info.EndPag_Proc = Me.EndPag_Proc
             End If
-            If IsColumnNull("NumReg_Proc") Then
-                SetColumnNull("NumReg_Proc")
-            Else
+            If Not IsColumnNull("NumReg_Proc") Then
                 __Info.NumReg_Proc = Me.NumReg_Proc
             End If
-            If IsColumnNull("HistLanc_Proc") Then
-                SetColumnNull("HistLanc_Proc")
-            Else
+            If Not IsColumnNull("HistLanc_Proc") Then
                 __Info.HistLanc_Proc = Me.HistLanc_Proc
             End If
-            If IsColumnNull("CategMovFin_Proc") Then
-                SetColumnNull("CategMovFin_Proc")
-            Else
+            If Not IsColumnNull("CategMovFin_Proc") Then
                 __Info.CategMovFin_Proc = Me.CategMovFin_Proc
             End If
-            If IsColumnNull("HistLancPago_Proc") Then
-                SetColumnNull("HistLancPago_Proc")
-            Else
+            If Not IsColumnNull("HistLancPago_Proc") Then
                 __Info.HistLancPago_Proc = Me.HistLancPago_Proc
             End If
-            If IsColumnNull("ConvenioConta_Proc") Then
-                SetColumnNull("ConvenioConta_Proc")
-            Else
+            If Not IsColumnNull("ConvenioConta_Proc") Then
                 __Info.ConvenioConta_Proc = Me.ConvenioConta_Proc
             End If
-            If IsColumnNull("DataAprovEmissao_proc") Then
-                SetColumnNull("DataAprovEmissao_proc")
-            Else
+            If Not IsColumnNull("DataAprovEmissao_proc") Then
                 __Info.DataAprovEmissao_proc = Me.DataAprovEmissao_proc
             End If
-            If IsColumnNull("UsrAprovEmissao_proc") Then
-                SetColumnNull("UsrAprovEmissao_proc")
-            Else
+            If Not IsColumnNull("UsrAprovEmissao_proc") Then
                 __Info.UsrAprovEmissao_proc = Me.UsrAprovEmissao_proc
             End If
-            If IsColumnNull("DataInicioCorrecao_Proc") Then
-                SetColumnNull("DataInicioCorrecao_Proc")
-            Else
+            If Not IsColumnNull("DataInicioCorrecao_Proc") Then
                 __Info.DataInicioCorrecao_Proc = Me.DataInicioCorrecao_Proc
             End If
-            If IsColumnNull("IndiceReajuste_proc") Then
-                SetColumnNull("IndiceReajuste_proc")
-            Else
+            If Not IsColumnNull("IndiceReajuste_proc") Then
                 __Info.IndiceReajuste_proc = Me.IndiceReajuste_proc
             End If
-            If IsColumnNull("EnviadoComoRiscoSacado_proc") Then
-                SetColumnNull("EnviadoComoRiscoSacado_proc")
-            Else
+            If Not IsColumnNull("EnviadoComoRiscoSacado_proc") Then
                 __Info.EnviadoComoRiscoSacado_proc = Me.EnviadoComoRiscoSacado_proc
             End If
-            If IsColumnNull("CodPesNovoBeneficiario_proc") Then
-                SetColumnNull("CodPesNovoBeneficiario_proc")
-            Else
+            If Not IsColumnNull("CodPesNovoBeneficiario_proc") Then
                 __Info.CodPesNovoBeneficiario_proc = Me.CodPesNovoBeneficiario_proc
             End If
             ' The two PIX columns come last. A column added to the table needs its own block here,
             ' its own Parameters property and its own Parc_ProcColumnNames entry, or it will not
             ' be copied or bound.
-            If IsColumnNull("PixCopiaCola_Proc") Then
-                SetColumnNull("PixCopiaCola_Proc")
-            Else
+            If Not IsColumnNull("PixCopiaCola_Proc") Then
                 __Info.PixCopiaCola_Proc = Me.PixCopiaCola_Proc
             End If
-            If IsColumnNull("PixTxid_Proc") Then
-                SetColumnNull("PixTxid_Proc")
-            Else
+            If Not IsColumnNull("PixTxid_Proc") Then
                 __Info.PixTxid_Proc = Me.PixTxid_Proc
             End If
         End If

@@ -686,14 +686,10 @@ Public MustInherit Class _Parcela_cot
             objParcela_cotInfo.Parcela_parc = Me.Parcela_parc
             ' A null column in the current row is left unassigned on the returned object instead
             ' of being read through the typed getter.
-            If MyBase.IsColumnNull(ColumnNames.Dtvenc_parc) Then
-                MyBase.SetColumnNull(ColumnNames.Dtvenc_parc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Dtvenc_parc) Then
                 objParcela_cotInfo.Dtvenc_parc = Me.Dtvenc_parc
             End If
-            If MyBase.IsColumnNull(ColumnNames.Valorvenc_parc) Then
-                MyBase.SetColumnNull(ColumnNames.Valorvenc_parc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Valorvenc_parc) Then
                 objParcela_cotInfo.Valorvenc_parc = Me.Valorvenc_parc
             End If
             objParcela_cotInfo.NumEnt_parc = Me.NumEnt_parc

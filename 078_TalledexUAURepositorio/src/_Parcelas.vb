@@ -864,54 +864,36 @@ Public MustInherit Class _Parcelas
 			objParcelasInfo.AtInat_par = AtInat_par
 			' A NULL column is not copied, so the matching member of the returned info object
 			' keeps the value it had when constructed.
-			If MyBase.IsColumnNull(ColumnNames.DataCad_par) Then
-				MyBase.SetColumnNull(ColumnNames.DataCad_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataCad_par) Then
 				objParcelasInfo.DataCad_par = DataCad_par
 			End If
-			If MyBase.IsColumnNull(ColumnNames.TipoPara_par) Then
-				MyBase.SetColumnNull(ColumnNames.TipoPara_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.TipoPara_par) Then
 				objParcelasInfo.TipoPara_par = TipoPara_par
 			End If
-			If MyBase.IsColumnNull(ColumnNames.UsrCad_par) Then
-				MyBase.SetColumnNull(ColumnNames.UsrCad_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrCad_par) Then
 				objParcelasInfo.UsrCad_par = UsrCad_par
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CategParc_par) Then
-				MyBase.SetColumnNull(ColumnNames.CategParc_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CategParc_par) Then
 				objParcelasInfo.CategParc_par = CategParc_par
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ForaIRPF_par) Then
-				MyBase.SetColumnNull(ColumnNames.ForaIRPF_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ForaIRPF_par) Then
 				objParcelasInfo.ForaIRPF_par = ForaIRPF_par
 			End If
 			objParcelasInfo.DesconsiderarNoDescQuitacao_par = DesconsiderarNoDescQuitacao_par
 			objParcelasInfo.DesconsiderarNoEnvioPorEmail_par = DesconsiderarNoEnvioPorEmail_par
 			objParcelasInfo.DesconsiderarNoRateioCobranca_par = DesconsiderarNoRateioCobranca_par
-			If MyBase.IsColumnNull(ColumnNames.CategMovFin_par) Then
-				MyBase.SetColumnNull(ColumnNames.CategMovFin_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CategMovFin_par) Then
 				objParcelasInfo.CategMovFin_par = CategMovFin_par
 			End If
 			objParcelasInfo.Financiamento_par = Financiamento_par
-			If MyBase.IsColumnNull(ColumnNames.Cap_par) Then
-				MyBase.SetColumnNull(ColumnNames.Cap_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Cap_par) Then
 				objParcelasInfo.Cap_par = Cap_par
 			End If
-			If MyBase.IsColumnNull(ColumnNames.TipoSerie_par) Then
-				MyBase.SetColumnNull(ColumnNames.TipoSerie_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.TipoSerie_par) Then
 				objParcelasInfo.TipoSerie_par = TipoSerie_par
 			End If
 			objParcelasInfo.AplicarCurvaObra_par = AplicarCurvaObra_par
-			If MyBase.IsColumnNull(ColumnNames.TipoNovaParcelaParcial_par) Then
-				MyBase.SetColumnNull(ColumnNames.TipoNovaParcelaParcial_par)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.TipoNovaParcelaParcial_par) Then
 				objParcelasInfo.TipoNovaParcelaParcial_par = TipoNovaParcelaParcial_par
 			End If
 		End If

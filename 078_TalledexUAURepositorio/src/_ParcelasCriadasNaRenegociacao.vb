@@ -1731,19 +1731,13 @@ Public MustInherit Class _ParcelasCriadasNaRenegociacao
             objParcelasCriadasNaRenegociacaoInfo.NumVhist_pcr = Me.NumVhist_pcr
             ' Null origin columns leave the matching info field unset. The info object keeps its
             ' own default for that field.
-            If MyBase.IsColumnNull("TipoOrigem_pcr") Then
-                MyBase.SetColumnNull("TipoOrigem_pcr")
-            Else
+            If Not MyBase.IsColumnNull("TipoOrigem_pcr") Then
                 objParcelasCriadasNaRenegociacaoInfo.TipoOrigem_pcr = Me.TipoOrigem_pcr
             End If
-            If MyBase.IsColumnNull("NumParcOrigem_pcr") Then
-                MyBase.SetColumnNull("NumParcOrigem_pcr")
-            Else
+            If Not MyBase.IsColumnNull("NumParcOrigem_pcr") Then
                 objParcelasCriadasNaRenegociacaoInfo.NumParcOrigem_pcr = Me.NumParcOrigem_pcr
             End If
-            If MyBase.IsColumnNull("NumParcGerOrigem_pcr") Then
-                MyBase.SetColumnNull("NumParcGerOrigem_pcr")
-            Else
+            If Not MyBase.IsColumnNull("NumParcGerOrigem_pcr") Then
                 objParcelasCriadasNaRenegociacaoInfo.NumParcGerOrigem_pcr = Me.NumParcGerOrigem_pcr
             End If
         End If

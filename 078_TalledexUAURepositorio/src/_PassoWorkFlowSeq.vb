@@ -966,14 +966,10 @@ Public MustInherit Class _PassoWorkFlowSeq
             objPassoWorkFlowSeqInfo.NumVcwf_pwfs = Me.NumVcwf_pwfs
             objPassoWorkFlowSeqInfo.Num_pwfs = Me.Num_pwfs
 
-            If Me.IsColumnNull("NumSeq_pwfs") Then
-                Me.SetColumnNull("NumSeq_pwfs")
-            Else
+            If Not Me.IsColumnNull("NumSeq_pwfs") Then
                 objPassoWorkFlowSeqInfo.NumSeq_pwfs = Me.NumSeq_pwfs
             End If
-            If Me.IsColumnNull("Caminho_pwfs") Then
-                Me.SetColumnNull("Caminho_pwfs")
-            Else
+            If Not Me.IsColumnNull("Caminho_pwfs") Then
                 objPassoWorkFlowSeqInfo.Caminho_pwfs = Me.Caminho_pwfs
             End If
         End If

@@ -2291,9 +2291,7 @@ Public MustInherit Class _PassoWorkflow
             retInfo.NumPasso_pwf = Me.NumPasso_pwf
             ' For UsrResp_pwf, Decisao_pwf, ObsCliente_pwf and Identificador_pwf, a null value is
             ' not copied, so the returned info keeps its own value for that field.
-            If Me.IsColumnNull("UsrResp_pwf") Then
-                MyBase.SetColumnNull("UsrResp_pwf")
-            Else
+            If Not Me.IsColumnNull("UsrResp_pwf") Then
                 retInfo.UsrResp_pwf = Me.UsrResp_pwf
             End If
             retInfo.Obs_pwf = Me.Obs_pwf
@@ -2301,20 +2299,14 @@ Public MustInherit Class _PassoWorkflow
             retInfo.TempoTermino_pwf = Me.TempoTermino_pwf
             retInfo.UsrCad_pwf = Me.UsrCad_pwf
             retInfo.DataCad_pwf = Me.DataCad_pwf
-            If Me.IsColumnNull("Decisao_pwf") Then
-                MyBase.SetColumnNull("Decisao_pwf")
-            Else
+            If Not Me.IsColumnNull("Decisao_pwf") Then
                 retInfo.Decisao_pwf = Me.Decisao_pwf
             End If
             retInfo.VisivelUAUweb_pwf = Me.VisivelUAUweb_pwf
-            If Me.IsColumnNull("ObsCliente_pwf") Then
-                MyBase.SetColumnNull("ObsCliente_pwf")
-            Else
+            If Not Me.IsColumnNull("ObsCliente_pwf") Then
                 retInfo.ObsCliente_pwf = Me.ObsCliente_pwf
             End If
-            If Me.IsColumnNull("Identificador_pwf") Then
-                MyBase.SetColumnNull("Identificador_pwf")
-            Else
+            If Not Me.IsColumnNull("Identificador_pwf") Then
                 retInfo.Identificador_pwf = Me.Identificador_pwf
             End If
             retInfo.MultiplaResposta_pwf = Me.MultiplaResposta_pwf

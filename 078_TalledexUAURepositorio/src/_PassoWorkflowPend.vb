@@ -1539,35 +1539,25 @@ Me.MultiplaResposta_pwfp = objPassoWorkflowPendInfo.MultiplaResposta_pwfp
             ' Null columns are not read through the typed getters, and the matching info
             ' property is left unset. This applies to QuemRPen_pwfp, QdoLPen_pwfp,
             ' NumPen_pwfp, ObsCliente_pwfp and Identificador_pwfp.
-            If (MyBase.IsColumnNull(ColumnNames.QuemRPen_pwfp)) Then
-                MyBase.SetColumnNull(ColumnNames.QuemRPen_pwfp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.QuemRPen_pwfp) Then
                 objPassoWorkflowPendInfo.QuemRPen_pwfp = Me.QuemRPen_pwfp
             End If
 
-            If (MyBase.IsColumnNull(ColumnNames.QdoLPen_pwfp)) Then
-                MyBase.SetColumnNull(ColumnNames.QdoLPen_pwfp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.QdoLPen_pwfp) Then
                 objPassoWorkflowPendInfo.QdoLPen_pwfp = Me.QdoLPen_pwfp
             End If
 
-            If (MyBase.IsColumnNull(ColumnNames.NumPen_pwfp)) Then
-                MyBase.SetColumnNull(ColumnNames.NumPen_pwfp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumPen_pwfp) Then
                 objPassoWorkflowPendInfo.NumPen_pwfp = Me.NumPen_pwfp
             End If
 
             objPassoWorkflowPendInfo.VisivelUAUweb_pwfp = Me.VisivelUAUweb_pwfp
 
-            If (MyBase.IsColumnNull(ColumnNames.ObsCliente_pwfp)) Then
-                MyBase.SetColumnNull(ColumnNames.ObsCliente_pwfp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ObsCliente_pwfp) Then
                 objPassoWorkflowPendInfo.ObsCliente_pwfp = Me.ObsCliente_pwfp
             End If
 
-            If (MyBase.IsColumnNull(ColumnNames.Identificador_pwfp)) Then
-                MyBase.SetColumnNull(ColumnNames.Identificador_pwfp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Identificador_pwfp) Then
                 objPassoWorkflowPendInfo.Identificador_pwfp = Me.Identificador_pwfp
             End If
 

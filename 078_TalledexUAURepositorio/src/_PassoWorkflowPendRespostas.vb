@@ -575,14 +575,10 @@ Public MustInherit Class _PassoWorkflowPendRespostas
         objPassoWorkflowPendRespostasInfo.TipoResp_pwpr = TipoResp_pwpr
         objPassoWorkflowPendRespostasInfo.DescrResp_pwpr = DescrResp_pwpr
         ' When a nullable column is null, the matching Info property is left unassigned.
-        If Me.IsColumnNull("CadCateg_pwpr") Then
-            Me.SetColumnNull("CadCateg_pwpr")
-        Else
+        If Not Me.IsColumnNull("CadCateg_pwpr") Then
             objPassoWorkflowPendRespostasInfo.CadCateg_pwpr = CadCateg_pwpr
         End If
-        If Me.IsColumnNull("CategVinculada_pwpr") Then
-            Me.SetColumnNull("CategVinculada_pwpr")
-        Else
+        If Not Me.IsColumnNull("CategVinculada_pwpr") Then
             objPassoWorkflowPendRespostasInfo.CategVinculada_pwpr = CategVinculada_pwpr
         End If
         Return objPassoWorkflowPendRespostasInfo

@@ -656,14 +656,10 @@ Public MustInherit Class _PassoWorkflowRespostas
             objPassoWorkflowRespostasInfo.TipoResp_pwr = Me.TipoResp_pwr
             ' A null column is not copied, so the returned Info keeps its own default for
             ' CodCateg_pwr and CategVinculada_pwr.
-            If MyBase.IsColumnNull("CodCateg_pwr") Then
-                MyBase.SetColumnNull("CodCateg_pwr")
-            Else
+            If Not MyBase.IsColumnNull("CodCateg_pwr") Then
                 objPassoWorkflowRespostasInfo.CodCateg_pwr = Me.CodCateg_pwr
             End If
-            If MyBase.IsColumnNull("CategVinculada_pwr") Then
-                MyBase.SetColumnNull("CategVinculada_pwr")
-            Else
+            If Not MyBase.IsColumnNull("CategVinculada_pwr") Then
                 objPassoWorkflowRespostasInfo.CategVinculada_pwr = Me.CategVinculada_pwr
             End If
             objPassoWorkflowRespostasInfo.DataCad_pwr = Me.DataCad_pwr

@@ -1235,14 +1235,10 @@ Public MustInherit Class _PassoWorkflowSeqPend
 			objPassoWorkflowSeqPendInfo.NumPasso_pwsp = Me.NumPasso_pwsp
 			objPassoWorkflowSeqPendInfo.Num_pwsp = Me.Num_pwsp
 			' When a column is null it is left unset on the returned info.
-			If MyBase.IsColumnNull("NumSeq_pwsp") Then
-				Me.SetColumnNull("NumSeq_pwsp")
-			Else
+			If Not MyBase.IsColumnNull("NumSeq_pwsp") Then
 				objPassoWorkflowSeqPendInfo.NumSeq_pwsp = Me.NumSeq_pwsp
 			End If
-			If MyBase.IsColumnNull("Caminho_pwsp") Then
-				Me.SetColumnNull("Caminho_pwsp")
-			Else
+			If Not MyBase.IsColumnNull("Caminho_pwsp") Then
 				objPassoWorkflowSeqPendInfo.Caminho_pwsp = Me.Caminho_pwsp
 			End If
 		End If

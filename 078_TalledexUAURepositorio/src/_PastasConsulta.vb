@@ -1340,23 +1340,17 @@ Public MustInherit Class _PastasConsulta
             info.Tipo_pst = Me.Tipo_pst
             ' NULL parent columns are left at the info object's default value instead of being
             ' read through the typed getter.
-            If MyBase.IsColumnNull("NumPastaPai_pst") Then
-                SetColumnNull("NumPastaPai_pst")
-            Else
+            If Not MyBase.IsColumnNull("NumPastaPai_pst") Then
                 info.NumPastaPai_pst = Me.NumPastaPai_pst
             End If
-            If MyBase.IsColumnNull("TipoPastaPai_pst") Then
-                SetColumnNull("TipoPastaPai_pst")
-            Else
+            If Not MyBase.IsColumnNull("TipoPastaPai_pst") Then
                 info.TipoPastaPai_pst = Me.TipoPastaPai_pst
             End If
             info.Descr_pst = Me.Descr_pst
             info.UsrCad_pst = Me.UsrCad_pst
             info.DataCad_pst = Me.DataCad_pst
             info.IntExt_pst = Me.IntExt_pst
-            If MyBase.IsColumnNull("IntExtPastaPai_pst") Then
-                SetColumnNull("IntExtPastaPai_pst")
-            Else
+            If Not MyBase.IsColumnNull("IntExtPastaPai_pst") Then
                 info.IntExtPastaPai_pst = Me.IntExtPastaPai_pst
             End If
         End If

@@ -30,176 +30,110 @@ Partial Public MustInherit Class _Patrimonio
 			' info member at its default, so a null and a real default value such as zero look the
 			' same in the returned object. The column name string must match the entry in
 			' PatrimonioColumnNames exactly.
-			If Me.IsColumnNull("CodPat_Pat") Then
-				Me.SetColumnNull("CodPat_Pat")
-			Else
+			If Not Me.IsColumnNull("CodPat_Pat") Then
 				objInfo.CodPat_Pat = CodPat_Pat
 			End If
-			If Me.IsColumnNull("DataAquis_Pat") Then
-				Me.SetColumnNull("DataAquis_Pat")
-			Else
+			If Not Me.IsColumnNull("DataAquis_Pat") Then
 				objInfo.DataAquis_Pat = DataAquis_Pat
 			End If
-			If Me.IsColumnNull("PrecoLoc_Pat") Then
-				Me.SetColumnNull("PrecoLoc_Pat")
-			Else
+			If Not Me.IsColumnNull("PrecoLoc_Pat") Then
 				objInfo.PrecoLoc_Pat = PrecoLoc_Pat
 			End If
-			If Me.IsColumnNull("CodDeprec_Pat") Then
-				Me.SetColumnNull("CodDeprec_Pat")
-			Else
+			If Not Me.IsColumnNull("CodDeprec_Pat") Then
 				objInfo.CodDeprec_Pat = CodDeprec_Pat
 			End If
-			If Me.IsColumnNull("TempoMinLoc_Pat") Then
-				Me.SetColumnNull("TempoMinLoc_Pat")
-			Else
+			If Not Me.IsColumnNull("TempoMinLoc_Pat") Then
 				objInfo.TempoMinLoc_Pat = TempoMinLoc_Pat
 			End If
-			If Me.IsColumnNull("Status_Pat") Then
-				Me.SetColumnNull("Status_Pat")
-			Else
+			If Not Me.IsColumnNull("Status_Pat") Then
 				objInfo.Status_Pat = Status_Pat
 			End If
-			If Me.IsColumnNull("Anexos_Pat") Then
-				Me.SetColumnNull("Anexos_Pat")
-			Else
+			If Not Me.IsColumnNull("Anexos_Pat") Then
 				objInfo.Anexos_Pat = Anexos_Pat
 			End If
-			If Me.IsColumnNull("UsrFurt_Pat") Then
-				Me.SetColumnNull("UsrFurt_Pat")
-			Else
+			If Not Me.IsColumnNull("UsrFurt_Pat") Then
 				objInfo.UsrFurt_Pat = UsrFurt_Pat
 			End If
-			If Me.IsColumnNull("DataCadFurt_Pat") Then
-				Me.SetColumnNull("DataCadFurt_Pat")
-			Else
+			If Not Me.IsColumnNull("DataCadFurt_Pat") Then
 				objInfo.DataCadFurt_Pat = DataCadFurt_Pat
 			End If
-			If Me.IsColumnNull("ObsFurt_Pat") Then
-				Me.SetColumnNull("ObsFurt_Pat")
-			Else
+			If Not Me.IsColumnNull("ObsFurt_Pat") Then
 				objInfo.ObsFurt_Pat = ObsFurt_Pat
 			End If
-			If Me.IsColumnNull("CodMarca_Pat") Then
-				Me.SetColumnNull("CodMarca_Pat")
-			Else
+			If Not Me.IsColumnNull("CodMarca_Pat") Then
 				objInfo.CodMarca_Pat = CodMarca_Pat
 			End If
-			If Me.IsColumnNull("CapDep_Pat") Then
-				Me.SetColumnNull("CapDep_Pat")
-			Else
+			If Not Me.IsColumnNull("CapDep_Pat") Then
 				objInfo.CapDep_Pat = CapDep_Pat
 			End If
-			If Me.IsColumnNull("DataVenda_Pat") Then
-				Me.SetColumnNull("DataVenda_Pat")
-			Else
+			If Not Me.IsColumnNull("DataVenda_Pat") Then
 				objInfo.DataVenda_Pat = DataVenda_Pat
 			End If
-			If Me.IsColumnNull("DataDescarte_Pat") Then
-				Me.SetColumnNull("DataDescarte_Pat")
-			Else
+			If Not Me.IsColumnNull("DataDescarte_Pat") Then
 				objInfo.DataDescarte_Pat = DataDescarte_Pat
 			End If
-			If Me.IsColumnNull("UsrVenda_Pat") Then
-				Me.SetColumnNull("UsrVenda_Pat")
-			Else
+			If Not Me.IsColumnNull("UsrVenda_Pat") Then
 				objInfo.UsrVenda_Pat = UsrVenda_Pat
 			End If
-			If Me.IsColumnNull("UsrDescarte_Pat") Then
-				Me.SetColumnNull("UsrDescarte_Pat")
-			Else
+			If Not Me.IsColumnNull("UsrDescarte_Pat") Then
 				objInfo.UsrDescarte_Pat = UsrDescarte_Pat
 			End If
-			If Me.IsColumnNull("CodLocArm_Pat") Then
-				Me.SetColumnNull("CodLocArm_Pat")
-			Else
+			If Not Me.IsColumnNull("CodLocArm_Pat") Then
 				objInfo.CodLocArm_Pat = CodLocArm_Pat
 			End If
-			If Me.IsColumnNull("Complemento_Pat") Then
-				Me.SetColumnNull("Complemento_Pat")
-			Else
+			If Not Me.IsColumnNull("Complemento_Pat") Then
 				objInfo.Complemento_Pat = Complemento_Pat
 			End If
-			If Me.IsColumnNull("CodEstCons_Pat") Then
-				Me.SetColumnNull("CodEstCons_Pat")
-			Else
+			If Not Me.IsColumnNull("CodEstCons_Pat") Then
 				objInfo.CodEstCons_Pat = CodEstCons_Pat
 			End If
 			' Read without a null check, unlike the columns around it.
 			objInfo.ValPrecoUnit_Pat = ValPrecoUnit_Pat
-			If Me.IsColumnNull("CapFinal_Pat") Then
-				Me.SetColumnNull("CapFinal_Pat")
-			Else
+			If Not Me.IsColumnNull("CapFinal_Pat") Then
 				objInfo.CapFinal_Pat = CapFinal_Pat
 			End If
 			' This column and ItemEssencial_pat end in a lowercase "_pat". Keep that spelling
 			' identical here, in Parameters and in PatrimonioColumnNames.
-			If Me.IsColumnNull("IndUtilizacaoBem_pat") Then
-				Me.SetColumnNull("IndUtilizacaoBem_pat")
-			Else
+			If Not Me.IsColumnNull("IndUtilizacaoBem_pat") Then
 				objInfo.IndUtilizacaoBem_pat = IndUtilizacaoBem_pat
 			End If
-			If Me.IsColumnNull("PrecoLocImprodutivo_Pat") Then
-				Me.SetColumnNull("PrecoLocImprodutivo_Pat")
-			Else
+			If Not Me.IsColumnNull("PrecoLocImprodutivo_Pat") Then
 				objInfo.PrecoLocImprodutivo_Pat = PrecoLocImprodutivo_Pat
 			End If
-			If Me.IsColumnNull("NumVen_Pat") Then
-				Me.SetColumnNull("NumVen_Pat")
-			Else
+			If Not Me.IsColumnNull("NumVen_Pat") Then
 				objInfo.NumVen_Pat = NumVen_Pat
 			End If
 			objInfo.ValorVen_Pat = ValorVen_Pat
-			If Me.IsColumnNull("DataAlt_Pat") Then
-				Me.SetColumnNull("DataAlt_Pat")
-			Else
+			If Not Me.IsColumnNull("DataAlt_Pat") Then
 				objInfo.DataAlt_Pat = DataAlt_Pat
 			End If
-			If Me.IsColumnNull("UsrAlt_Pat") Then
-				Me.SetColumnNull("UsrAlt_Pat")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_Pat") Then
 				objInfo.UsrAlt_Pat = UsrAlt_Pat
 			End If
 			objInfo.AprovDesap_Pat = AprovDesap_Pat
-			If Me.IsColumnNull("DataAprov_Pat") Then
-				Me.SetColumnNull("DataAprov_Pat")
-			Else
+			If Not Me.IsColumnNull("DataAprov_Pat") Then
 				objInfo.DataAprov_Pat = DataAprov_Pat
 			End If
-			If Me.IsColumnNull("UsrAprov_Pat") Then
-				Me.SetColumnNull("UsrAprov_Pat")
-			Else
+			If Not Me.IsColumnNull("UsrAprov_Pat") Then
 				objInfo.UsrAprov_Pat = UsrAprov_Pat
 			End If
-			If Me.IsColumnNull("Peso_Pat") Then
-				Me.SetColumnNull("Peso_Pat")
-			Else
+			If Not Me.IsColumnNull("Peso_Pat") Then
 				objInfo.Peso_Pat = Peso_Pat
 			End If
-			If Me.IsColumnNull("Altura_Pat") Then
-				Me.SetColumnNull("Altura_Pat")
-			Else
+			If Not Me.IsColumnNull("Altura_Pat") Then
 				objInfo.Altura_Pat = Altura_Pat
 			End If
-			If Me.IsColumnNull("Largura_Pat") Then
-				Me.SetColumnNull("Largura_Pat")
-			Else
+			If Not Me.IsColumnNull("Largura_Pat") Then
 				objInfo.Largura_Pat = Largura_Pat
 			End If
 			objInfo.Depreciar_Pat = Depreciar_Pat
-			If Me.IsColumnNull("NumMscPlc_Pat") Then
-				Me.SetColumnNull("NumMscPlc_Pat")
-			Else
+			If Not Me.IsColumnNull("NumMscPlc_Pat") Then
 				objInfo.NumMscPlc_Pat = NumMscPlc_Pat
 			End If
-			If Me.IsColumnNull("AnoPlc_Pat") Then
-				Me.SetColumnNull("AnoPlc_Pat")
-			Else
+			If Not Me.IsColumnNull("AnoPlc_Pat") Then
 				objInfo.AnoPlc_Pat = AnoPlc_Pat
 			End If
-			If Me.IsColumnNull("ContaPlc_Pat") Then
-				Me.SetColumnNull("ContaPlc_Pat")
-			Else
+			If Not Me.IsColumnNull("ContaPlc_Pat") Then
 				objInfo.ContaPlc_Pat = ContaPlc_Pat
 			End If
 			' Last column copied. A new column added to the table needs a line here, a parameter

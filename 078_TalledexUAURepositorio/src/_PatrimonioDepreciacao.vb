@@ -2330,47 +2330,31 @@ Private _joins As JoinsProxy = Nothing
             objInfo.Valor_PatDep = Me.Valor_PatDep
             ' Optional columns that are null are not copied, so the info object keeps its own
             ' initial values for them.
-            If Me.IsColumnNull("ValorManut_PatDep") Then
-                MyBase.SetColumnNull("ValorManut_PatDep")
-            Else
+            If Not Me.IsColumnNull("ValorManut_PatDep") Then
                 objInfo.ValorManut_PatDep = Me.ValorManut_PatDep
             End If
-            If Me.IsColumnNull("NumMnt_PatDep") Then
-                MyBase.SetColumnNull("NumMnt_PatDep")
-            Else
+            If Not Me.IsColumnNull("NumMnt_PatDep") Then
                 objInfo.NumMnt_PatDep = Me.NumMnt_PatDep
             End If
             objInfo.UsrCad_PatDep = Me.UsrCad_PatDep
             objInfo.DataCad_PatDep = Me.DataCad_PatDep
-            If Me.IsColumnNull("UsrAlt_PatDep") Then
-                MyBase.SetColumnNull("UsrAlt_PatDep")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_PatDep") Then
                 objInfo.UsrAlt_PatDep = Me.UsrAlt_PatDep
             End If
 
-            If Me.IsColumnNull("DataAlt_PatDep") Then
-                MyBase.SetColumnNull("DataAlt_PatDep")
-            Else
+            If Not Me.IsColumnNull("DataAlt_PatDep") Then
                 objInfo.DataAlt_PatDep = Me.DataAlt_PatDep
             End If
-            If Me.IsColumnNull("Observacao_PatDep") Then
-                MyBase.SetColumnNull("Observacao_PatDep")
-            Else
+            If Not Me.IsColumnNull("Observacao_PatDep") Then
                 objInfo.Observacao_PatDep = Me.Observacao_PatDep
             End If
-            If Me.IsColumnNull("Anexos_PatDep") Then
-                MyBase.SetColumnNull("Anexos_PatDep")
-            Else
+            If Not Me.IsColumnNull("Anexos_PatDep") Then
                 objInfo.Anexos_PatDep = Me.Anexos_PatDep
             End If
-            If Me.IsColumnNull("Taxa_PatDep") Then
-                MyBase.SetColumnNull("Taxa_PatDep")
-            Else
+            If Not Me.IsColumnNull("Taxa_PatDep") Then
                 objInfo.Taxa_PatDep = Me.Taxa_PatDep
             End If
-            If Me.IsColumnNull("Prazo_PatDep") Then
-                MyBase.SetColumnNull("Prazo_PatDep")
-            Else
+            If Not Me.IsColumnNull("Prazo_PatDep") Then
                 objInfo.Prazo_PatDep = Me.Prazo_PatDep
             End If
         End If

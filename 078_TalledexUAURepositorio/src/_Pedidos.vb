@@ -1840,20 +1840,14 @@ End Sub
 			objPedidosInfo.DtPedido_ped = Me.DtPedido_ped
                ' A NULL in Quem_ped, ObsPedido_ped or Anexos_ped leaves that info field at its
                ' default rather than copying a value.
-               If Me.IsColumnNull("Quem_ped") Then
-                   Me.SetColumnNull("Quem_ped")
-               Else
+               If Not Me.IsColumnNull("Quem_ped") Then
 			    objPedidosInfo.Quem_ped = Me.Quem_ped
                End If
 			objPedidosInfo.Tipo_ped = Me.Tipo_ped
-               If Me.IsColumnNull("ObsPedido_ped") Then
-                   Me.SetColumnNull("ObsPedido_ped")
-               Else
+               If Not Me.IsColumnNull("ObsPedido_ped") Then
 			    objPedidosInfo.ObsPedido_ped = Me.ObsPedido_ped
                End If
-               If Me.IsColumnNull("Anexos_ped") Then
-                   Me.SetColumnNull("Anexos_ped")
-               Else
+               If Not Me.IsColumnNull("Anexos_ped") Then
 			    objPedidosInfo.Anexos_ped = Me.Anexos_ped
                End If
 			objPedidosInfo.CasaDecQtde_Ped = Me.CasaDecQtde_Ped

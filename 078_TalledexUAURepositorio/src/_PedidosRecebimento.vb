@@ -3519,14 +3519,10 @@ Public MustInherit Class _PedidosRecebimento
             objPedidosRecebimentoInfo.Tipo_pr = Me.Tipo_pr
             objPedidosRecebimentoInfo.NumParcGer_pr = Me.NumParcGer_pr
             objPedidosRecebimentoInfo.DataCalculo_pr = Me.DataCalculo_pr
-            If Me.IsColumnNull(ColumnNames.ValorReajustado_pr) Then
-                Me.SetColumnNull(ColumnNames.ValorReajustado_pr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ValorReajustado_pr) Then
                 objPedidosRecebimentoInfo.ValorReajustado_pr = Me.ValorReajustado_pr
             End If
-            If Me.IsColumnNull(ColumnNames.DataVenc_pr) Then
-                Me.SetColumnNull(ColumnNames.DataVenc_pr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataVenc_pr) Then
                 objPedidosRecebimentoInfo.DataVenc_pr = Me.DataVenc_pr
             End If
             objPedidosRecebimentoInfo.NumPedido_pr = Me.NumPedido_pr
@@ -3538,28 +3534,20 @@ Public MustInherit Class _PedidosRecebimento
             objPedidosRecebimentoInfo.Adquirente_pr = Me.Adquirente_pr
             objPedidosRecebimentoInfo.DataCad_pr = Me.DataCad_pr
             objPedidosRecebimentoInfo.UsrCad_pr = Me.UsrCad_pr
-            If Me.IsColumnNull(ColumnNames.DataCancel_pr) Then
-                Me.SetColumnNull(ColumnNames.DataCancel_pr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCancel_pr) Then
                 objPedidosRecebimentoInfo.DataCancel_pr = Me.DataCancel_pr
             End If
-            If Me.IsColumnNull(ColumnNames.UsrCancel_pr) Then
-                Me.SetColumnNull(ColumnNames.UsrCancel_pr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCancel_pr) Then
                 objPedidosRecebimentoInfo.UsrCancel_pr = Me.UsrCancel_pr
             End If
             objPedidosRecebimentoInfo.NumEst_pr = Me.NumEst_pr
-            If Me.IsColumnNull(ColumnNames.ValorDesc_pr) Then
-                Me.SetColumnNull(ColumnNames.ValorDesc_pr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ValorDesc_pr) Then
                 objPedidosRecebimentoInfo.ValorDesc_pr = Me.ValorDesc_pr
             End If
             objPedidosRecebimentoInfo.PartePac_pr = Me.PartePac_pr
             objPedidosRecebimentoInfo.Antecipacao_pr = Me.Antecipacao_pr
             objPedidosRecebimentoInfo.Origem_pr = Me.Origem_pr
-            If Me.IsColumnNull(ColumnNames.ValorTot_pr) Then
-                Me.SetColumnNull(ColumnNames.ValorTot_pr)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ValorTot_pr) Then
                 objPedidosRecebimentoInfo.ValorTot_pr = Me.ValorTot_pr
             End If
         End If

@@ -2473,9 +2473,7 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
             objPendenciaInfo.Num_pen = Me.Num_pen
             objPendenciaInfo.Desc_pen = Me.Desc_pen
             objPendenciaInfo.QuemL_pen = Me.QuemL_pen
-            If Me.IsColumnNull(ColumnNames.QdoR_pen) Then
-                Me.SetColumnNull(ColumnNames.QdoR_pen)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.QdoR_pen) Then
                 objPendenciaInfo.QdoR_pen = Me.QdoR_pen
             End If
             
@@ -2484,33 +2482,23 @@ Public MustInherit Class _Pendencia : Inherits SqlClientEntity
             objPendenciaInfo.ComEmail_pen = Me.ComEmail_pen
             objPendenciaInfo.NumDoc_pen = Me.NumDoc_pen
             objPendenciaInfo.Empresa_pen = Me.Empresa_pen
-            If Me.IsColumnNull(ColumnNames.DtAviso_pen) Then
-                Me.SetColumnNull(ColumnNames.DtAviso_pen)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtAviso_pen) Then
                 objPendenciaInfo.DtAviso_pen = Me.DtAviso_pen
             End If
             
-            If Me.IsColumnNull(ColumnNames.HrAviso_pen) Then
-                Me.SetColumnNull(ColumnNames.HrAviso_pen)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.HrAviso_pen) Then
                 objPendenciaInfo.HrAviso_pen = Me.HrAviso_pen
             End If
             
-            If Me.IsColumnNull(ColumnNames.CodCateg_pen) Then
-                Me.SetColumnNull(ColumnNames.CodCateg_pen)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodCateg_pen) Then
                 objPendenciaInfo.CodCateg_pen = Me.CodCateg_pen
             End If
             
-            If Me.IsColumnNull(ColumnNames.Obs_pen) Then
-                Me.SetColumnNull(ColumnNames.Obs_pen)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Obs_pen) Then
                 objPendenciaInfo.Obs_pen = Me.Obs_pen
             End If
             
-            If Me.IsColumnNull(ColumnNames.DataAtivacao_pen) Then
-                Me.SetColumnNull(ColumnNames.DataAtivacao_pen)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataAtivacao_pen) Then
                 objPendenciaInfo.DataAtivacao_pen = Me.DataAtivacao_pen
             End If
             

@@ -358,209 +358,128 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
             objPendenciaFinanceiraHCMInfo.CodFor_pfh = Me.CodFor_pfh
             objPendenciaFinanceiraHCMInfo.TipTis_pfh = Me.TipTis_pfh
             ' For a null column the record's property is left unassigned and keeps its initial
-            ' value. The SetColumnNull call acts on this entity's current row, not on the returned
-            ' record.
-            If IsColumnNull("CodCif_pfh") Then
-                SetColumnNull("CodCif_pfh")
-            Else
+            ' value.
+            If Not IsColumnNull("CodCif_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodCif_pfh = Me.CodCif_pfh
             End If
-            If IsColumnNull("CodTrs_pfh") Then
-                SetColumnNull("CodTrs_pfh")
-            Else
+            If Not IsColumnNull("CodTrs_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodTrs_pfh = Me.CodTrs_pfh
             End If
-            If IsColumnNull("SerNfi_pfh") Then
-                SetColumnNull("SerNfi_pfh")
-            Else
+            If Not IsColumnNull("SerNfi_pfh") Then
                 objPendenciaFinanceiraHCMInfo.SerNfi_pfh = Me.SerNfi_pfh
             End If
-            If IsColumnNull("VncTit_pfh") Then
-                SetColumnNull("VncTit_pfh")
-            Else
+            If Not IsColumnNull("VncTit_pfh") Then
                 objPendenciaFinanceiraHCMInfo.VncTit_pfh = Me.VncTit_pfh
             End If
-            If IsColumnNull("ValTit_pfh") Then
-                SetColumnNull("ValTit_pfh")
-            Else
+            If Not IsColumnNull("ValTit_pfh") Then
                 objPendenciaFinanceiraHCMInfo.ValTit_pfh = Me.ValTit_pfh
             End If
-            If IsColumnNull("TipCol_pfh") Then
-                SetColumnNull("TipCol_pfh")
-            Else
+            If Not IsColumnNull("TipCol_pfh") Then
                 objPendenciaFinanceiraHCMInfo.TipCol_pfh = Me.TipCol_pfh
             End If
-            If IsColumnNull("NumCad_pfh") Then
-                SetColumnNull("NumCad_pfh")
-            Else
+            If Not IsColumnNull("NumCad_pfh") Then
                 objPendenciaFinanceiraHCMInfo.NumCad_pfh = Me.NumCad_pfh
             End If
-            If IsColumnNull("CodCal_pfh") Then
-                SetColumnNull("CodCal_pfh")
-            Else
+            If Not IsColumnNull("CodCal_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodCal_pfh = Me.CodCal_pfh
             End If
-            If IsColumnNull("TipCal_pfh") Then
-                SetColumnNull("TipCal_pfh")
-            Else
+            If Not IsColumnNull("TipCal_pfh") Then
                 objPendenciaFinanceiraHCMInfo.TipCal_pfh = Me.TipCal_pfh
             End If
-            If IsColumnNull("IniPer_pfh") Then
-                SetColumnNull("IniPer_pfh")
-            Else
+            If Not IsColumnNull("IniPer_pfh") Then
                 objPendenciaFinanceiraHCMInfo.IniPer_pfh = Me.IniPer_pfh
             End If
-            If IsColumnNull("IniFer_pfh") Then
-                SetColumnNull("IniFer_pfh")
-            Else
+            If Not IsColumnNull("IniFer_pfh") Then
                 objPendenciaFinanceiraHCMInfo.IniFer_pfh = Me.IniFer_pfh
             End If
-            If IsColumnNull("DatDem_pfh") Then
-                SetColumnNull("DatDem_pfh")
-            Else
+            If Not IsColumnNull("DatDem_pfh") Then
                 objPendenciaFinanceiraHCMInfo.DatDem_pfh = Me.DatDem_pfh
             End If
-            If IsColumnNull("CodDep_pfh") Then
-                SetColumnNull("CodDep_pfh")
-            Else
+            If Not IsColumnNull("CodDep_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodDep_pfh = Me.CodDep_pfh
             End If
-            If IsColumnNull("CodSin_pfh") Then
-                SetColumnNull("CodSin_pfh")
-            Else
+            If Not IsColumnNull("CodSin_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodSin_pfh = Me.CodSin_pfh
             End If
-            If IsColumnNull("RatGps_pfh") Then
-                SetColumnNull("RatGps_pfh")
-            Else
+            If Not IsColumnNull("RatGps_pfh") Then
                 objPendenciaFinanceiraHCMInfo.RatGps_pfh = Me.RatGps_pfh
             End If
-            If IsColumnNull("ObsTit_pfh") Then
-                SetColumnNull("ObsTit_pfh")
-            Else
+            If Not IsColumnNull("ObsTit_pfh") Then
                 objPendenciaFinanceiraHCMInfo.ObsTit_pfh = Me.ObsTit_pfh
             End If
-            If IsColumnNull("StsOpr_pfh") Then
-                SetColumnNull("StsOpr_pfh")
-            Else
+            If Not IsColumnNull("StsOpr_pfh") Then
                 objPendenciaFinanceiraHCMInfo.StsOpr_pfh = Me.StsOpr_pfh
             End If
-            If IsColumnNull("TipAgr_pfh") Then
-                SetColumnNull("TipAgr_pfh")
-            Else
+            If Not IsColumnNull("TipAgr_pfh") Then
                 objPendenciaFinanceiraHCMInfo.TipAgr_pfh = Me.TipAgr_pfh
             End If
-            If IsColumnNull("CodRed_pfh") Then
-                SetColumnNull("CodRed_pfh")
-            Else
+            If Not IsColumnNull("CodRed_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodRed_pfh = Me.CodRed_pfh
             End If
-            If IsColumnNull("CtaFin_pfh") Then
-                SetColumnNull("CtaFin_pfh")
-            Else
+            If Not IsColumnNull("CtaFin_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CtaFin_pfh = Me.CtaFin_pfh
             End If
-            If IsColumnNull("CodNtg_pfh") Then
-                SetColumnNull("CodNtg_pfh")
-            Else
+            If Not IsColumnNull("CodNtg_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodNtg_pfh = Me.CodNtg_pfh
             End If
-            If IsColumnNull("CodCcu_pfh") Then
-                SetColumnNull("CodCcu_pfh")
-            Else
+            If Not IsColumnNull("CodCcu_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodCcu_pfh = Me.CodCcu_pfh
             End If
-            If IsColumnNull("CodRat_pfh") Then
-                SetColumnNull("CodRat_pfh")
-            Else
+            If Not IsColumnNull("CodRat_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodRat_pfh = Me.CodRat_pfh
             End If
-            If IsColumnNull("OriGps_pfh") Then
-                SetColumnNull("OriGps_pfh")
-            Else
+            If Not IsColumnNull("OriGps_pfh") Then
                 objPendenciaFinanceiraHCMInfo.OriGps_pfh = Me.OriGps_pfh
             End If
-            If IsColumnNull("CodOem_pfh") Then
-                SetColumnNull("CodOem_pfh")
-            Else
+            If Not IsColumnNull("CodOem_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodOem_pfh = Me.CodOem_pfh
             End If
-            If IsColumnNull("DatEnt_pfh") Then
-                SetColumnNull("DatEnt_pfh")
-            Else
+            If Not IsColumnNull("DatEnt_pfh") Then
                 objPendenciaFinanceiraHCMInfo.DatEnt_pfh = Me.DatEnt_pfh
             End If
-            If IsColumnNull("DatEmi_pfh") Then
-                SetColumnNull("DatEmi_pfh")
-            Else
+            If Not IsColumnNull("DatEmi_pfh") Then
                 objPendenciaFinanceiraHCMInfo.DatEmi_pfh = Me.DatEmi_pfh
             End If
-            If IsColumnNull("ModPag_pfh") Then
-                SetColumnNull("ModPag_pfh")
-            Else
+            If Not IsColumnNull("ModPag_pfh") Then
                 objPendenciaFinanceiraHCMInfo.ModPag_pfh = Me.ModPag_pfh
             End If
-            If IsColumnNull("FilSap_pfh") Then
-                SetColumnNull("FilSap_pfh")
-            Else
+            If Not IsColumnNull("FilSap_pfh") Then
                 objPendenciaFinanceiraHCMInfo.FilSap_pfh = Me.FilSap_pfh
             End If
-            If IsColumnNull("GruCon_pfh") Then
-                SetColumnNull("GruCon_pfh")
-            Else
+            If Not IsColumnNull("GruCon_pfh") Then
                 objPendenciaFinanceiraHCMInfo.GruCon_pfh = Me.GruCon_pfh
             End If
-            If IsColumnNull("CodRec_pfh") Then
-                SetColumnNull("CodRec_pfh")
-            Else
+            If Not IsColumnNull("CodRec_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodRec_pfh = Me.CodRec_pfh
             End If
-            If IsColumnNull("TitTer_pfh") Then
-                SetColumnNull("TitTer_pfh")
-            Else
+            If Not IsColumnNull("TitTer_pfh") Then
                 objPendenciaFinanceiraHCMInfo.TitTer_pfh = Me.TitTer_pfh
             End If
-            If IsColumnNull("CodUsu_pfh") Then
-                SetColumnNull("CodUsu_pfh")
-            Else
+            If Not IsColumnNull("CodUsu_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodUsu_pfh = Me.CodUsu_pfh
             End If
-            If IsColumnNull("CodBan_pfh") Then
-                SetColumnNull("CodBan_pfh")
-            Else
+            If Not IsColumnNull("CodBan_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodBan_pfh = Me.CodBan_pfh
             End If
-            If IsColumnNull("CodAge_pfh") Then
-                SetColumnNull("CodAge_pfh")
-            Else
+            If Not IsColumnNull("CodAge_pfh") Then
                 objPendenciaFinanceiraHCMInfo.CodAge_pfh = Me.CodAge_pfh
             End If
-            If IsColumnNull("NumTit_pfh") Then
-                SetColumnNull("NumTit_pfh")
-            Else
+            If Not IsColumnNull("NumTit_pfh") Then
                 objPendenciaFinanceiraHCMInfo.NumTit_pfh = Me.NumTit_pfh
             End If
-            If IsColumnNull("IdProc_pfh") Then
-                SetColumnNull("IdProc_pfh")
-            Else
+            If Not IsColumnNull("IdProc_pfh") Then
                 objPendenciaFinanceiraHCMInfo.IdProc_pfh = Me.IdProc_pfh
             End If
-            If IsColumnNull("TipOpe_pfh") Then
-                SetColumnNull("TipOpe_pfh")
-            Else
+            If Not IsColumnNull("TipOpe_pfh") Then
                 objPendenciaFinanceiraHCMInfo.TipOpe_pfh = Me.TipOpe_pfh
             End If
             objPendenciaFinanceiraHCMInfo.UsrCad_pfh = Me.UsrCad_pfh
             objPendenciaFinanceiraHCMInfo.DtCad_pfh = Me.DtCad_pfh
             objPendenciaFinanceiraHCMInfo.Status_pfh = Me.Status_pfh
-            If IsColumnNull("LogErros_pfh") Then
-                SetColumnNull("LogErros_pfh")
-            Else
+            If Not IsColumnNull("LogErros_pfh") Then
                 objPendenciaFinanceiraHCMInfo.LogErros_pfh = Me.LogErros_pfh
             End If
-            If IsColumnNull("Anexos_pfh") Then
-                SetColumnNull("Anexos_pfh")
-            Else
+            If Not IsColumnNull("Anexos_pfh") Then
                 objPendenciaFinanceiraHCMInfo.Anexos_pfh = Me.Anexos_pfh
             End If
             objPendenciaFinanceiraHCMInfo.Empresa_pfh = Me.Empresa_pfh

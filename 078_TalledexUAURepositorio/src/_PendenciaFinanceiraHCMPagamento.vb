@@ -2280,90 +2280,61 @@ Public MustInherit Class _PendenciaFinanceiraHCMPagamento
 			' Num_pfhp and CodForn_pfhp are copied with no null check. The other columns are
 			' copied only when not NULL.
 			objPendenciaFinanceiraHCMPagamentoInfo.Num_pfhp = Me.Num_pfhp
-			' A NULL column leaves the info field at its default. SetColumnNull here acts on
-			' this entity's current row, not on the info object.
-			If IsColumnNull("NumPfh_pfhp") Then
-				SetColumnNull("NumPfh_pfhp")
-			Else
+			' A NULL column leaves the info field at its default.
+			If Not IsColumnNull("NumPfh_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.NumPfh_pfhp = Me.NumPfh_pfhp
 			End If
 
-			If IsColumnNull("NumPfhr_pfhp") Then
-				SetColumnNull("NumPfhr_pfhp")
-			Else
+			If Not IsColumnNull("NumPfhr_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.NumPfhr_pfhp = Me.NumPfhr_pfhp
 			End If
 
-			If IsColumnNull("EmpresaProc_pfhp") Then
-				SetColumnNull("EmpresaProc_pfhp")
-			Else
+			If Not IsColumnNull("EmpresaProc_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.EmpresaProc_pfhp = Me.EmpresaProc_pfhp
 			End If
 
-			If IsColumnNull("ObraProc_pfhp") Then
-				SetColumnNull("ObraProc_pfhp")
-			Else
+			If Not IsColumnNull("ObraProc_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.ObraProc_pfhp = Me.ObraProc_pfhp
 			End If
 
-			If IsColumnNull("NumProc_pfhp") Then
-				SetColumnNull("NumProc_pfhp")
-			Else
+			If Not IsColumnNull("NumProc_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.NumProc_pfhp = Me.NumProc_pfhp
 			End If
 
 			objPendenciaFinanceiraHCMPagamentoInfo.CodForn_pfhp = Me.CodForn_pfhp
-			If IsColumnNull("EmpresaBanco_pfhp") Then
-				SetColumnNull("EmpresaBanco_pfhp")
-			Else
+			If Not IsColumnNull("EmpresaBanco_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.EmpresaBanco_pfhp = Me.EmpresaBanco_pfhp
 			End If
 
-			If IsColumnNull("NumeroBanco_pfhp") Then
-				SetColumnNull("NumeroBanco_pfhp")
-			Else
+			If Not IsColumnNull("NumeroBanco_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.NumeroBanco_pfhp = Me.NumeroBanco_pfhp
 			End If
 
-			If IsColumnNull("ContaBanco_pfhp") Then
-				SetColumnNull("ContaBanco_pfhp")
-			Else
+			If Not IsColumnNull("ContaBanco_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.ContaBanco_pfhp = Me.ContaBanco_pfhp
 			End If
 
-			If IsColumnNull("ConvenioConta_pfhp") Then
-				SetColumnNull("ConvenioConta_pfhp")
-			Else
+			If Not IsColumnNull("ConvenioConta_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.ConvenioConta_pfhp = Me.ConvenioConta_pfhp
 			End If
 
-			If IsColumnNull("TipoChq_pfhp") Then
-				SetColumnNull("TipoChq_pfhp")
-			Else
+			If Not IsColumnNull("TipoChq_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.TipoChq_pfhp = Me.TipoChq_pfhp
 			End If
 
-			If IsColumnNull("FormaPgto_pfhp") Then
-				SetColumnNull("FormaPgto_pfhp")
-			Else
+			If Not IsColumnNull("FormaPgto_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.FormaPgto_pfhp = Me.FormaPgto_pfhp
 			End If
 
-			If IsColumnNull("TipoPgto_pfhp") Then
-				SetColumnNull("TipoPgto_pfhp")
-			Else
+			If Not IsColumnNull("TipoPgto_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.TipoPgto_pfhp = Me.TipoPgto_pfhp
 			End If
 
-			If IsColumnNull("Grupo_pfhp") Then
-				SetColumnNull("Grupo_pfhp")
-			Else
+			If Not IsColumnNull("Grupo_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.Grupo_pfhp = Me.Grupo_pfhp
 			End If
 
-			If IsColumnNull("NossoNumero_pfhp") Then
-				SetColumnNull("NossoNumero_pfhp")
-			Else
+			If Not IsColumnNull("NossoNumero_pfhp") Then
 				objPendenciaFinanceiraHCMPagamentoInfo.NossoNumero_pfhp = Me.NossoNumero_pfhp
 			End If
 

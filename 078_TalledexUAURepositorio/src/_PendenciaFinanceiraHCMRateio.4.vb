@@ -256,143 +256,91 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
                 info.CodRed_pfhr = .CodRed_pfhr
                 info.CtaFin_pfhr = .CtaFin_pfhr
                 ' This pattern repeats for every optional column. The test is by name, so the
-                ' string must match the column name exactly. On null, SetColumnNull acts on this
-                ' entity, not on info, and nothing is assigned to info for that column.
-                If .IsColumnNull("TipTis_pfhr") Then
-                    .SetColumnNull("TipTis_pfhr")
-                Else
+                ' string must match the column name exactly. On null, nothing is assigned to info
+                ' for that column.
+                If Not .IsColumnNull("TipTis_pfhr") Then
                     info.TipTis_pfhr = .TipTis_pfhr
                 End If
-                If .IsColumnNull("CodCif_pfhr") Then
-                    .SetColumnNull("CodCif_pfhr")
-                Else
+                If Not .IsColumnNull("CodCif_pfhr") Then
                     info.CodCif_pfhr = .CodCif_pfhr
                 End If
-                If .IsColumnNull("CodTrs_pfhr") Then
-                    .SetColumnNull("CodTrs_pfhr")
-                Else
+                If Not .IsColumnNull("CodTrs_pfhr") Then
                     info.CodTrs_pfhr = .CodTrs_pfhr
                 End If
-                If .IsColumnNull("SerNfi_pfhr") Then
-                    .SetColumnNull("SerNfi_pfhr")
-                Else
+                If Not .IsColumnNull("SerNfi_pfhr") Then
                     info.SerNfi_pfhr = .SerNfi_pfhr
                 End If
                 ' For the DATETIME columns (VncTit, IniPer, IniFer, DatDem, DatEnt, DatEmi), a
                 ' null leaves info at DateTime.MinValue, 1/1/0001 00:00:00.
-                If .IsColumnNull("VncTit_pfhr") Then
-                    .SetColumnNull("VncTit_pfhr")
-                Else
+                If Not .IsColumnNull("VncTit_pfhr") Then
                     info.VncTit_pfhr = .VncTit_pfhr
                 End If
-                If .IsColumnNull("TipCol_pfhr") Then
-                    .SetColumnNull("TipCol_pfhr")
-                Else
+                If Not .IsColumnNull("TipCol_pfhr") Then
                     info.TipCol_pfhr = .TipCol_pfhr
                 End If
-                If .IsColumnNull("NumCad_pfhr") Then
-                    .SetColumnNull("NumCad_pfhr")
-                Else
+                If Not .IsColumnNull("NumCad_pfhr") Then
                     info.NumCad_pfhr = .NumCad_pfhr
                 End If
-                If .IsColumnNull("CodCal_pfhr") Then
-                    .SetColumnNull("CodCal_pfhr")
-                Else
+                If Not .IsColumnNull("CodCal_pfhr") Then
                     info.CodCal_pfhr = .CodCal_pfhr
                 End If
-                If .IsColumnNull("IniPer_pfhr") Then
-                    .SetColumnNull("IniPer_pfhr")
-                Else
+                If Not .IsColumnNull("IniPer_pfhr") Then
                     info.IniPer_pfhr = .IniPer_pfhr
                 End If
-                If .IsColumnNull("IniFer_pfhr") Then
-                    .SetColumnNull("IniFer_pfhr")
-                Else
+                If Not .IsColumnNull("IniFer_pfhr") Then
                     info.IniFer_pfhr = .IniFer_pfhr
                 End If
-                If .IsColumnNull("DatDem_pfhr") Then
-                    .SetColumnNull("DatDem_pfhr")
-                Else
+                If Not .IsColumnNull("DatDem_pfhr") Then
                     info.DatDem_pfhr = .DatDem_pfhr
                 End If
-                If .IsColumnNull("CodDep_pfhr") Then
-                    .SetColumnNull("CodDep_pfhr")
-                Else
+                If Not .IsColumnNull("CodDep_pfhr") Then
                     info.CodDep_pfhr = .CodDep_pfhr
                 End If
-                If .IsColumnNull("CodSin_pfhr") Then
-                    .SetColumnNull("CodSin_pfhr")
-                Else
+                If Not .IsColumnNull("CodSin_pfhr") Then
                     info.CodSin_pfhr = .CodSin_pfhr
                 End If
-                If .IsColumnNull("RatGps_pfhr") Then
-                    .SetColumnNull("RatGps_pfhr")
-                Else
+                If Not .IsColumnNull("RatGps_pfhr") Then
                     info.RatGps_pfhr = .RatGps_pfhr
                 End If
-                If .IsColumnNull("StsOpr_pfhr") Then
-                    .SetColumnNull("StsOpr_pfhr")
-                Else
+                If Not .IsColumnNull("StsOpr_pfhr") Then
                     info.StsOpr_pfhr = .StsOpr_pfhr
                 End If
-                If .IsColumnNull("TipAgr_pfhr") Then
-                    .SetColumnNull("TipAgr_pfhr")
-                Else
+                If Not .IsColumnNull("TipAgr_pfhr") Then
                     info.TipAgr_pfhr = .TipAgr_pfhr
                 End If
-                If .IsColumnNull("CodNtg_pfhr") Then
-                    .SetColumnNull("CodNtg_pfhr")
-                Else
+                If Not .IsColumnNull("CodNtg_pfhr") Then
                     info.CodNtg_pfhr = .CodNtg_pfhr
                 End If
                 ' A null ValRat_pfhr leaves info.ValRat_pfhr at 0.0, the same as a stored zero
                 ' amount.
-                If .IsColumnNull("ValRat_pfhr") Then
-                    .SetColumnNull("ValRat_pfhr")
-                Else
+                If Not .IsColumnNull("ValRat_pfhr") Then
                     info.ValRat_pfhr = .ValRat_pfhr
                 End If
-                If .IsColumnNull("NumTit_pfhr") Then
-                    .SetColumnNull("NumTit_pfhr")
-                Else
+                If Not .IsColumnNull("NumTit_pfhr") Then
                     info.NumTit_pfhr = .NumTit_pfhr
                 End If
-                If .IsColumnNull("OriGps_pfhr") Then
-                    .SetColumnNull("OriGps_pfhr")
-                Else
+                If Not .IsColumnNull("OriGps_pfhr") Then
                     info.OriGps_pfhr = .OriGps_pfhr
                 End If
-                If .IsColumnNull("CodOem_pfhr") Then
-                    .SetColumnNull("CodOem_pfhr")
-                Else
+                If Not .IsColumnNull("CodOem_pfhr") Then
                     info.CodOem_pfhr = .CodOem_pfhr
                 End If
-                If .IsColumnNull("DatEnt_pfhr") Then
-                    .SetColumnNull("DatEnt_pfhr")
-                Else
+                If Not .IsColumnNull("DatEnt_pfhr") Then
                     info.DatEnt_pfhr = .DatEnt_pfhr
                 End If
-                If .IsColumnNull("DatEmi_pfhr") Then
-                    .SetColumnNull("DatEmi_pfhr")
-                Else
+                If Not .IsColumnNull("DatEmi_pfhr") Then
                     info.DatEmi_pfhr = .DatEmi_pfhr
                 End If
-                If .IsColumnNull("ModPag_pfhr") Then
-                    .SetColumnNull("ModPag_pfhr")
-                Else
+                If Not .IsColumnNull("ModPag_pfhr") Then
                     info.ModPag_pfhr = .ModPag_pfhr
                 End If
-                If .IsColumnNull("FilSap_pfhr") Then
-                    .SetColumnNull("FilSap_pfhr")
-                Else
+                If Not .IsColumnNull("FilSap_pfhr") Then
                     info.FilSap_pfhr = .FilSap_pfhr
                 End If
                 ' TipCif_pfhr is copied without a null test, while CodCif_pfhr above has one. Keep
                 ' that difference in mind when changing the nullability of either column.
                 info.TipCif_pfhr = .TipCif_pfhr
-                If .IsColumnNull("CodUsu_pfhr") Then
-                    .SetColumnNull("CodUsu_pfhr")
-                Else
+                If Not .IsColumnNull("CodUsu_pfhr") Then
                     info.CodUsu_pfhr = .CodUsu_pfhr
                 End If
                 ' UsrCad_pfhr, DtCad_pfhr and Status_pfhr are copied without a null test, like the
@@ -402,15 +350,11 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
                 info.Status_pfhr = .Status_pfhr
                 ' LogErros_pfhr maps to a TEXT column. On null, info.LogErros_pfhr stays Nothing
                 ' rather than an empty string.
-                If .IsColumnNull("LogErros_pfhr") Then
-                    .SetColumnNull("LogErros_pfhr")
-                Else
+                If Not .IsColumnNull("LogErros_pfhr") Then
                     info.LogErros_pfhr = .LogErros_pfhr
                 End If
                 ' Anexos_pfhr is a TINYINT held as Byte, range 0 to 255. A null leaves 0.
-                If .IsColumnNull("Anexos_pfhr") Then
-                    .SetColumnNull("Anexos_pfhr")
-                Else
+                If Not .IsColumnNull("Anexos_pfhr") Then
                     info.Anexos_pfhr = .Anexos_pfhr
                 End If
             End If

@@ -959,24 +959,18 @@ End Sub
 		objPerguntasInfo.Descr_Perg = Me.Descr_Perg
 		' For a null column the field on the returned object is left unassigned. Callers have to
 		' check for null themselves and not rely on the default value they read.
-		If Me.IsColumnNull("TipoResp_Perg") then			
-			Me.SetColumnNull("TipoResp_Perg")
-		Else
+		If Not Me.IsColumnNull("TipoResp_Perg") Then
 			objPerguntasInfo.TipoResp_Perg = Me.TipoResp_Perg
 		End If
 
 		objPerguntasInfo.DataCad_Perg = Me.DataCad_Perg
 		objPerguntasInfo.UsrCad_Perg = Me.UsrCad_Perg
 
-		If Me.IsColumnNull("DataAlt_Perg") then			
-			Me.SetColumnNull("DataAlt_Perg")
-		Else
+		If Not Me.IsColumnNull("DataAlt_Perg") Then
 			objPerguntasInfo.DataAlt_Perg = Me.DataAlt_Perg
 		End If
 
-		If Me.IsColumnNull("UsrAlt_Perg") then			
-			Me.SetColumnNull("UsrAlt_Perg")
-		Else
+		If Not Me.IsColumnNull("UsrAlt_Perg") Then
 			objPerguntasInfo.UsrAlt_Perg = Me.UsrAlt_Perg
 		End If
 

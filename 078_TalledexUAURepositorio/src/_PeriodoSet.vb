@@ -1262,9 +1262,7 @@ End If
 			objPeriodoSet.Mes_Per = Mes_Per
 			objPeriodoSet.Valor_Per = Valor_Per
 			objPeriodoSet.NumBloco_Per = NumBloco_Per
-				If IsColumnNull("Porc_Per") then
-					MyBase.SetColumnNull("Porc_Per")
-				Else
+				If Not IsColumnNull("Porc_Per") Then
         	objPeriodoSet.Porc_Per = Porc_Per
         End If
 

@@ -1866,27 +1866,19 @@ Public MustInherit Class _PersoCap
 			objPersoCapInfo.ProvReal_per = Me.ProvReal_per
 			objPersoCapInfo.Etapa_per = Me.Etapa_per
 			objPersoCapInfo.CredDeb_per = Me.CredDeb_per
-			If Me.IsColumnNull(ColumnNames.EspObrBcoFor_per) Then
-				Me.SetColumnNull(ColumnNames.EspObrBcoFor_per)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.EspObrBcoFor_per) Then
 				objPersoCapInfo.EspObrBcoFor_per = Me.EspObrBcoFor_per				
 			End If	
 			
-			If Me.IsColumnNull(ColumnNames.Compl_per) Then
-				Me.SetColumnNull(ColumnNames.Compl_per)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Compl_per) Then
 				objPersoCapInfo.Compl_per = Me.Compl_per				
 			End If	
 			
-			If Me.IsColumnNull(ColumnNames.HistPadrao_per) Then
-				Me.SetColumnNull(ColumnNames.HistPadrao_per)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.HistPadrao_per) Then
 				objPersoCapInfo.HistPadrao_per = Me.HistPadrao_per				
 			End If	
 			
-			If Me.IsColumnNull(ColumnNames.Anexos_Per) Then
-				Me.SetColumnNull(ColumnNames.Anexos_Per)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_Per) Then
 				objPersoCapInfo.Anexos_Per = Me.Anexos_Per				
 			End If	
 			

@@ -1520,9 +1520,7 @@ Public MustInherit Class _PesBanco
 
             ' A null NomeAg_pcb is not copied, so the info object keeps its own default for
             ' that column.
-            If (IsColumnNull(ColumnNames.NomeAg_pcb)) Then
-                SetColumnNull(ColumnNames.NomeAg_pcb)
-            Else
+            If Not IsColumnNull(ColumnNames.NomeAg_pcb) Then
                 objPesBancoInfo.NomeAg_pcb = Me.NomeAg_pcb
             End If
 

@@ -1480,34 +1480,22 @@ Public MustInherit Class _PesBem
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objPesBemInfo.Cod_pb = Cod_pb
 			objPesBemInfo.Seq_pb = Seq_pb
-			If MyBase.IsColumnNull("Descr_pb") Then
-				MyBase.SetColumnNull("Descr_pb")
-			Else
+			If Not MyBase.IsColumnNull("Descr_pb") Then
 				objPesBemInfo.Descr_pb = Descr_pb
 			End If
-			If MyBase.IsColumnNull("Tipo_pb") Then
-				MyBase.SetColumnNull("Tipo_pb")
-			Else
+			If Not MyBase.IsColumnNull("Tipo_pb") Then
 				objPesBemInfo.Tipo_pb = Tipo_pb
 			End If
-			If MyBase.IsColumnNull("Valor_pb") Then
-				MyBase.SetColumnNull("Valor_pb")
-			Else
+			If Not MyBase.IsColumnNull("Valor_pb") Then
 				objPesBemInfo.Valor_pb = Valor_pb
 			End If
-			If MyBase.IsColumnNull("Moeda_pb") Then
-				MyBase.SetColumnNull("Moeda_pb")
-			Else
+			If Not MyBase.IsColumnNull("Moeda_pb") Then
 				objPesBemInfo.Moeda_pb = Moeda_pb
 			End If
-			If MyBase.IsColumnNull("Codigo_pb") Then
-				MyBase.SetColumnNull("Codigo_pb")
-			Else
+			If Not MyBase.IsColumnNull("Codigo_pb") Then
 				objPesBemInfo.Codigo_pb = Codigo_pb
 			End If
-			If MyBase.IsColumnNull("Anexos_pb") Then
-				MyBase.SetColumnNull("Anexos_pb")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_pb") Then
 				objPesBemInfo.Anexos_pb = Anexos_pb
 			End If
 		End If

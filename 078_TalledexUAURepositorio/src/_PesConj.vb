@@ -3213,121 +3213,82 @@ Public MustInherit Class _PesConj
 		Dim objPesConjInfo As PesConjInfo = New PesConjInfo()
 		If Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)
 			objPesConjInfo.Cod_pc = Me.Cod_pc
-			' A NULL column leaves the matching info property as PesConjInfo starts. The
-			' SetColumnNull call acts on this entity, not on the info.
-			If Me.IsColumnNull(ColumnNames.Nome_pc)
-				Me.SetColumnNull(ColumnNames.Nome_pc)
-			Else
+			' A NULL column leaves the matching info property as PesConjInfo starts.
+			If Not Me.IsColumnNull(ColumnNames.Nome_pc) Then
 				objPesConjInfo.Nome_pc = Me.Nome_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Dtcas_pc)
-				Me.SetColumnNull(ColumnNames.Dtcas_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Dtcas_pc) Then
 				objPesConjInfo.Dtcas_pc = Me.Dtcas_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Dtnasc_pc)
-				Me.SetColumnNull(ColumnNames.Dtnasc_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Dtnasc_pc) Then
 				objPesConjInfo.Dtnasc_pc = Me.Dtnasc_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Profis_pc)
-				Me.SetColumnNull(ColumnNames.Profis_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Profis_pc) Then
 				objPesConjInfo.Profis_pc = Me.Profis_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Serv_pc)
-				Me.SetColumnNull(ColumnNames.Serv_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Serv_pc) Then
 				objPesConjInfo.Serv_pc = Me.Serv_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Cargo_pc)
-				Me.SetColumnNull(ColumnNames.Cargo_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Cargo_pc) Then
 				objPesConjInfo.Cargo_pc = Me.Cargo_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Renda_pc)
-				Me.SetColumnNull(ColumnNames.Renda_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Renda_pc) Then
 				objPesConjInfo.Renda_pc = Me.Renda_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Moeda_pc)
-				Me.SetColumnNull(ColumnNames.Moeda_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Moeda_pc) Then
 				objPesConjInfo.Moeda_pc = Me.Moeda_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Cpf_pc)
-				Me.SetColumnNull(ColumnNames.Cpf_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Cpf_pc) Then
 				objPesConjInfo.Cpf_pc = Me.Cpf_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Fone_pc)
-				Me.SetColumnNull(ColumnNames.Fone_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Fone_pc) Then
 				objPesConjInfo.Fone_pc = Me.Fone_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Ramal_pc)
-				Me.SetColumnNull(ColumnNames.Ramal_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Ramal_pc) Then
 				objPesConjInfo.Ramal_pc = Me.Ramal_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Doc_pc)
-				Me.SetColumnNull(ColumnNames.Doc_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Doc_pc) Then
 				objPesConjInfo.Doc_pc = Me.Doc_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Tdoc_pc)
-				Me.SetColumnNull(ColumnNames.Tdoc_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Tdoc_pc) Then
 				objPesConjInfo.Tdoc_pc = Me.Tdoc_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Dtdoc_pc)
-				Me.SetColumnNull(ColumnNames.Dtdoc_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Dtdoc_pc) Then
 				objPesConjInfo.Dtdoc_pc = Me.Dtdoc_pc
 
 			End If
 			' Like Cod_pc, RegimeCasam_pc is copied without a null test.
 			objPesConjInfo.RegimeCasam_pc = Me.RegimeCasam_pc
-			If Me.IsColumnNull(ColumnNames.Ci_pc)
-				Me.SetColumnNull(ColumnNames.Ci_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Ci_pc) Then
 				objPesConjInfo.Ci_pc = Me.Ci_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Nacion_pc)
-				Me.SetColumnNull(ColumnNames.Nacion_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Nacion_pc) Then
 				objPesConjInfo.Nacion_pc = Me.Nacion_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.OrgExp_pc)
-				Me.SetColumnNull(ColumnNames.OrgExp_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.OrgExp_pc) Then
 				objPesConjInfo.OrgExp_pc = Me.OrgExp_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.Naturalid_pc)
-				Me.SetColumnNull(ColumnNames.Naturalid_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Naturalid_pc) Then
 				objPesConjInfo.Naturalid_pc = Me.Naturalid_pc
 
 			End If
-			If Me.IsColumnNull(ColumnNames.DataExp_pc)
-				Me.SetColumnNull(ColumnNames.DataExp_pc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataExp_pc) Then
 				objPesConjInfo.DataExp_pc = Me.DataExp_pc
 
 			End If

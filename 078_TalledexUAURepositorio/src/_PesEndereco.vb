@@ -871,93 +871,63 @@ Public MustInherit Class _PesEndereco
 			
 				' A null column is not assigned on the returned object. Only columns with
 				' values are copied across.
-				If Me.IsColumnNull(ColumnNames.Endereco_pend) Then
-					Me.SetColumnNull(ColumnNames.Endereco_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Endereco_pend) Then
 					objPesEnderecoInfo.Endereco_pend = Me.Endereco_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.Bairro_pend) Then
-					Me.SetColumnNull(ColumnNames.Bairro_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Bairro_pend) Then
 					objPesEnderecoInfo.Bairro_pend = Me.Bairro_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.Cidade_pend) Then
-					Me.SetColumnNull(ColumnNames.Cidade_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Cidade_pend) Then
 					objPesEnderecoInfo.Cidade_pend = Me.Cidade_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.UF_pend) Then
-					Me.SetColumnNull(ColumnNames.UF_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.UF_pend) Then
 					objPesEnderecoInfo.UF_pend = Me.UF_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.CEP_pend) Then
-					Me.SetColumnNull(ColumnNames.CEP_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.CEP_pend) Then
 					objPesEnderecoInfo.CEP_pend = Me.CEP_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.NumEnd_pend) Then
-					Me.SetColumnNull(ColumnNames.NumEnd_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.NumEnd_pend) Then
 					objPesEnderecoInfo.NumEnd_pend = Me.NumEnd_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.ComplEndereco_pend) Then
-					Me.SetColumnNull(ColumnNames.ComplEndereco_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.ComplEndereco_pend) Then
 					objPesEnderecoInfo.ComplEndereco_pend = Me.ComplEndereco_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.ReferEnd_pend) Then
-					Me.SetColumnNull(ColumnNames.ReferEnd_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.ReferEnd_pend) Then
 					objPesEnderecoInfo.ReferEnd_pend = Me.ReferEnd_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.Proprio_pend) Then
-					Me.SetColumnNull(ColumnNames.Proprio_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.Proprio_pend) Then
 					objPesEnderecoInfo.Proprio_pend = Me.Proprio_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.NumCid_pend) Then
-					Me.SetColumnNull(ColumnNames.NumCid_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.NumCid_pend) Then
 					objPesEnderecoInfo.NumCid_pend = Me.NumCid_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.NumBrr_pend) Then
-					Me.SetColumnNull(ColumnNames.NumBrr_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.NumBrr_pend) Then
 					objPesEnderecoInfo.NumBrr_pend = Me.NumBrr_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.NumLogr_pend) Then
-					Me.SetColumnNull(ColumnNames.NumLogr_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.NumLogr_pend) Then
 					objPesEnderecoInfo.NumLogr_pend = Me.NumLogr_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.CodEmp_pend) Then
-					Me.SetColumnNull(ColumnNames.CodEmp_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.CodEmp_pend) Then
 					objPesEnderecoInfo.CodEmp_pend = Me.CodEmp_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.NomeEmp_pend) Then
-					Me.SetColumnNull(ColumnNames.NomeEmp_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.NomeEmp_pend) Then
 					objPesEnderecoInfo.NomeEmp_pend = Me.NomeEmp_pend
 				End If
 			
-				If Me.IsColumnNull(ColumnNames.TipoEndEmp_pend) Then
-					Me.SetColumnNull(ColumnNames.TipoEndEmp_pend)
-				Else
+				If Not Me.IsColumnNull(ColumnNames.TipoEndEmp_pend) Then
 					objPesEnderecoInfo.TipoEndEmp_pend = Me.TipoEndEmp_pend
 				End If
 			

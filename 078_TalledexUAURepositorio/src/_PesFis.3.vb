@@ -345,192 +345,130 @@ Partial Public MustInherit Class _PesFis
             ' A null column leaves the matching field of the new object unassigned, so it keeps
             ' its initial state instead of getting a converted value. The string names here must
             ' match PesFisColumnNames.
-            If MyBase.IsColumnNull("Lotacao_pf") Then
-                MyBase.SetColumnNull("Lotacao_pf")
-            Else
+            If Not MyBase.IsColumnNull("Lotacao_pf") Then
                 objPesFisInfo.Lotacao_pf = Me.Lotacao_pf
             End If
 
-            If MyBase.IsColumnNull("Cargo_pf") Then
-                MyBase.SetColumnNull("Cargo_pf")
-            Else
+            If Not MyBase.IsColumnNull("Cargo_pf") Then
                 objPesFisInfo.Cargo_pf = Me.Cargo_pf
             End If
 
-            If MyBase.IsColumnNull("Dtadm_pf") Then
-                MyBase.SetColumnNull("Dtadm_pf")
-            Else
+            If Not MyBase.IsColumnNull("Dtadm_pf") Then
                 objPesFisInfo.Dtadm_pf = Me.Dtadm_pf
             End If
 
-            If MyBase.IsColumnNull("Corresp_pf") Then
-                MyBase.SetColumnNull("Corresp_pf")
-            Else
+            If Not MyBase.IsColumnNull("Corresp_pf") Then
                 objPesFisInfo.Corresp_pf = Me.Corresp_pf
             End If
 
-            If MyBase.IsColumnNull("Estciv_pf") Then
-                MyBase.SetColumnNull("Estciv_pf")
-            Else
+            If Not MyBase.IsColumnNull("Estciv_pf") Then
                 objPesFisInfo.Estciv_pf = Me.Estciv_pf
             End If
 
-            If MyBase.IsColumnNull("Doc_pf") Then
-                MyBase.SetColumnNull("Doc_pf")
-            Else
+            If Not MyBase.IsColumnNull("Doc_pf") Then
                 objPesFisInfo.Doc_pf = Me.Doc_pf
             End If
 
-            If MyBase.IsColumnNull("Tdoc_pf") Then
-                MyBase.SetColumnNull("Tdoc_pf")
-            Else
+            If Not MyBase.IsColumnNull("Tdoc_pf") Then
                 objPesFisInfo.Tdoc_pf = Me.Tdoc_pf
             End If
 
-            If MyBase.IsColumnNull("Dtdoc_pf") Then
-                MyBase.SetColumnNull("Dtdoc_pf")
-            Else
+            If Not MyBase.IsColumnNull("Dtdoc_pf") Then
                 objPesFisInfo.Dtdoc_pf = Me.Dtdoc_pf
             End If
 
-            If MyBase.IsColumnNull("Sexo_pf") Then
-                MyBase.SetColumnNull("Sexo_pf")
-            Else
+            If Not MyBase.IsColumnNull("Sexo_pf") Then
                 objPesFisInfo.Sexo_pf = Me.Sexo_pf
             End If
 
-            If MyBase.IsColumnNull("Nacion_pf") Then
-                MyBase.SetColumnNull("Nacion_pf")
-            Else
+            If Not MyBase.IsColumnNull("Nacion_pf") Then
                 objPesFisInfo.Nacion_pf = Me.Nacion_pf
             End If
 
-            If MyBase.IsColumnNull("Numdep_pf") Then
-                MyBase.SetColumnNull("Numdep_pf")
-            Else
+            If Not MyBase.IsColumnNull("Numdep_pf") Then
                 objPesFisInfo.Numdep_pf = Me.Numdep_pf
             End If
 
-            If MyBase.IsColumnNull("Pai_pf") Then
-                MyBase.SetColumnNull("Pai_pf")
-            Else
+            If Not MyBase.IsColumnNull("Pai_pf") Then
                 objPesFisInfo.Pai_pf = Me.Pai_pf
             End If
 
-            If MyBase.IsColumnNull("Dtpai_pf") Then
-                MyBase.SetColumnNull("Dtpai_pf")
-            Else
+            If Not MyBase.IsColumnNull("Dtpai_pf") Then
                 objPesFisInfo.Dtpai_pf = Me.Dtpai_pf
             End If
 
-            If MyBase.IsColumnNull("Mae_pf") Then
-                MyBase.SetColumnNull("Mae_pf")
-            Else
+            If Not MyBase.IsColumnNull("Mae_pf") Then
                 objPesFisInfo.Mae_pf = Me.Mae_pf
             End If
 
-            If MyBase.IsColumnNull("Dtmae_pf") Then
-                MyBase.SetColumnNull("Dtmae_pf")
-            Else
+            If Not MyBase.IsColumnNull("Dtmae_pf") Then
                 objPesFisInfo.Dtmae_pf = Me.Dtmae_pf
             End If
 
             ' Naturalid_pf is read without a null check, mirroring AddNew.
             objPesFisInfo.Naturalid_pf = Me.Naturalid_pf
 
-            If MyBase.IsColumnNull("CodNacao_pf") Then
-                MyBase.SetColumnNull("CodNacao_pf")
-            Else
+            If Not MyBase.IsColumnNull("CodNacao_pf") Then
                 objPesFisInfo.CodNacao_pf = Me.CodNacao_pf
             End If
 
-            If MyBase.IsColumnNull("CodGrau_pf") Then
-                MyBase.SetColumnNull("CodGrau_pf")
-            Else
+            If Not MyBase.IsColumnNull("CodGrau_pf") Then
                 objPesFisInfo.CodGrau_pf = Me.CodGrau_pf
             End If
 
-            If MyBase.IsColumnNull("CodRaca_pf") Then
-                MyBase.SetColumnNull("CodRaca_pf")
-            Else
+            If Not MyBase.IsColumnNull("CodRaca_pf") Then
                 objPesFisInfo.CodRaca_pf = Me.CodRaca_pf
             End If
 
-            If MyBase.IsColumnNull("CodSMil_pf") Then
-                MyBase.SetColumnNull("CodSMil_pf")
-            Else
+            If Not MyBase.IsColumnNull("CodSMil_pf") Then
                 objPesFisInfo.CodSMil_pf = Me.CodSMil_pf
             End If
 
-            If MyBase.IsColumnNull("UfNasc_pf") Then
-                MyBase.SetColumnNull("UfNasc_pf")
-            Else
+            If Not MyBase.IsColumnNull("UfNasc_pf") Then
                 objPesFisInfo.UfNasc_pf = Me.UfNasc_pf
             End If
 
-            If MyBase.IsColumnNull("CidadeNat_pf") Then
-                MyBase.SetColumnNull("CidadeNat_pf")
-            Else
+            If Not MyBase.IsColumnNull("CidadeNat_pf") Then
                 objPesFisInfo.CidadeNat_pf = Me.CidadeNat_pf
             End If
 
-            If MyBase.IsColumnNull("FatorRH_pf") Then
-                MyBase.SetColumnNull("FatorRH_pf")
-            Else
+            If Not MyBase.IsColumnNull("FatorRH_pf") Then
                 objPesFisInfo.FatorRH_pf = Me.FatorRH_pf
             End If
 
-            If MyBase.IsColumnNull("RegCasamento_pf") Then
-                MyBase.SetColumnNull("RegCasamento_pf")
-            Else
+            If Not MyBase.IsColumnNull("RegCasamento_pf") Then
                 objPesFisInfo.RegCasamento_pf = Me.RegCasamento_pf
             End If
 
-            If MyBase.IsColumnNull("Cdi_pf") Then
-                MyBase.SetColumnNull("Cdi_pf")
-            Else
+            If Not MyBase.IsColumnNull("Cdi_pf") Then
                 objPesFisInfo.Cdi_pf = Me.Cdi_pf
             End If
 
-            If MyBase.IsColumnNull("NumPro_pf") Then
-                MyBase.SetColumnNull("NumPro_pf")
-            Else
+            If Not MyBase.IsColumnNull("NumPro_pf") Then
                 objPesFisInfo.NumPro_pf = Me.NumPro_pf
             End If
 
-            If MyBase.IsColumnNull("UniaoEstavel_pf") Then
-                MyBase.SetColumnNull("UniaoEstavel_pf")
-            Else
+            If Not MyBase.IsColumnNull("UniaoEstavel_pf") Then
                 objPesFisInfo.UniaoEstavel_pf = Me.UniaoEstavel_pf
             End If
 
-            If MyBase.IsColumnNull("DetalhaNacao_pf") Then
-                MyBase.SetColumnNull("DetalhaNacao_pf")
-            Else
+            If Not MyBase.IsColumnNull("DetalhaNacao_pf") Then
                 objPesFisInfo.DetalhaNacao_pf = Me.DetalhaNacao_pf
             End If
 
-            If MyBase.IsColumnNull("CodNacaoOrigem_pf") Then
-                MyBase.SetColumnNull("CodNacaoOrigem_pf")
-            Else
+            If Not MyBase.IsColumnNull("CodNacaoOrigem_pf") Then
                 objPesFisInfo.CodNacaoOrigem_pf = Me.CodNacaoOrigem_pf
             End If
 
-            If MyBase.IsColumnNull("CodMunicNasc_pf") Then
-                MyBase.SetColumnNull("CodMunicNasc_pf")
-            Else
+            If Not MyBase.IsColumnNull("CodMunicNasc_pf") Then
                 objPesFisInfo.CodMunicNasc_pf = Me.CodMunicNasc_pf
             End If
 
-            If MyBase.IsColumnNull("IndicativoFiscal_pf") Then
-                MyBase.SetColumnNull("IndicativoFiscal_pf")
-            Else
+            If Not MyBase.IsColumnNull("IndicativoFiscal_pf") Then
                 objPesFisInfo.IndicativoFiscal_pf = Me.IndicativoFiscal_pf
             End If
 
-            If MyBase.IsColumnNull("FormaTributacao_pf") Then
-                MyBase.SetColumnNull("FormaTributacao_pf")
-            Else
+            If Not MyBase.IsColumnNull("FormaTributacao_pf") Then
                 objPesFisInfo.FormaTributacao_pf = Me.FormaTributacao_pf
             End If
 

@@ -1263,45 +1263,31 @@ Public MustInherit Class _PesFisDeficiencia
 	
 				' A null column leaves the info object's field unset rather than copying a value
 				' into it.
-				If Me.IsColumnNull("Fisica_PesDef") Then
-					MyBase.SetColumnNull("Fisica_PesDef")
-				Else
+				If Not Me.IsColumnNull("Fisica_PesDef") Then
 					objPesFisDeficienciaInfo.Fisica_PesDef = Me.Fisica_PesDef
 				End If
 
-				If Me.IsColumnNull("Auditiva_PesDef") Then
-					MyBase.SetColumnNull("Auditiva_PesDef")
-				Else
+				If Not Me.IsColumnNull("Auditiva_PesDef") Then
 					objPesFisDeficienciaInfo.Auditiva_PesDef = Me.Auditiva_PesDef
 				End If
 
-				If Me.IsColumnNull("Visual_PesDef") Then
-					MyBase.SetColumnNull("Visual_PesDef")
-				Else
+				If Not Me.IsColumnNull("Visual_PesDef") Then
 					objPesFisDeficienciaInfo.Visual_PesDef = Me.Visual_PesDef
 				End If
 
-				If Me.IsColumnNull("Mental_PesDef") Then
-					MyBase.SetColumnNull("Mental_PesDef")
-				Else
+				If Not Me.IsColumnNull("Mental_PesDef") Then
 					objPesFisDeficienciaInfo.Mental_PesDef = Me.Mental_PesDef
 				End If
 
-				If Me.IsColumnNull("Intelectual_PesDef") Then
-					MyBase.SetColumnNull("Intelectual_PesDef")
-				Else
+				If Not Me.IsColumnNull("Intelectual_PesDef") Then
 					objPesFisDeficienciaInfo.Intelectual_PesDef = Me.Intelectual_PesDef
 				End If
 
-				If Me.IsColumnNull("Reabilitado_PesDef") Then
-					MyBase.SetColumnNull("Reabilitado_PesDef")
-				Else
+				If Not Me.IsColumnNull("Reabilitado_PesDef") Then
 					objPesFisDeficienciaInfo.Reabilitado_PesDef = Me.Reabilitado_PesDef
 				End If
 
-				If Me.IsColumnNull("Observacao_PesDef") Then
-					MyBase.SetColumnNull("Observacao_PesDef")
-				Else
+				If Not Me.IsColumnNull("Observacao_PesDef") Then
 					objPesFisDeficienciaInfo.Observacao_PesDef = Me.Observacao_PesDef
 				End If
 

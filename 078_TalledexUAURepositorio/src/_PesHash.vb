@@ -1308,14 +1308,10 @@ Public MustInherit Class _PesHash
 			objPesHashInfo.Valor_PHash = Me.Valor_PHash
 			objPesHashInfo.UsrCad_PHash = Me.UsrCad_PHash
 			objPesHashInfo.DtCad_PHash = Me.DtCad_PHash
-			If Me.IsColumnNull("CodPes_PHash") Then
-				Me.SetColumnNull("CodPes_PHash")
-			Else
+			If Not Me.IsColumnNull("CodPes_PHash") Then
 				objPesHashInfo.CodPes_PHash = Me.CodPes_PHash
 			End If
-			If Me.IsColumnNull("NumPpt_PHash") Then
-				Me.SetColumnNull("NumPpt_PHash")
-			Else
+			If Not Me.IsColumnNull("NumPpt_PHash") Then
 				objPesHashInfo.NumPpt_PHash = Me.NumPpt_PHash
 			End If
 		End If

@@ -1426,39 +1426,27 @@ Public MustInherit Class _PesJur
 			
                 ' For a null column the info property is not assigned, so it keeps the value a new
                 ' PesJurInfo starts with.
-                If Me.IsColumnNull(ColumnNames.Contato_pj) Then
-					Me.SetColumnNull(ColumnNames.Contato_pj)
-				Else
+                If Not Me.IsColumnNull(ColumnNames.Contato_pj) Then
 					BusinessInfo.Contato_pj = Me.Contato_pj
 				End If
 			
-                If Me.IsColumnNull(ColumnNames.Contato2_pj) Then
-					Me.SetColumnNull(ColumnNames.Contato2_pj)
-				Else
+                If Not Me.IsColumnNull(ColumnNames.Contato2_pj) Then
 					BusinessInfo.Contato2_pj = Me.Contato2_pj
 				End If
 			
-                If Me.IsColumnNull(ColumnNames.InsSuframa_pj) Then
-					Me.SetColumnNull(ColumnNames.InsSuframa_pj)
-				Else
+                If Not Me.IsColumnNull(ColumnNames.InsSuframa_pj) Then
 					BusinessInfo.InsSuframa_pj = Me.InsSuframa_pj
 				End If
 			
-                If Me.IsColumnNull(ColumnNames.Natureza_pj) Then
-					Me.SetColumnNull(ColumnNames.Natureza_pj)
-				Else
+                If Not Me.IsColumnNull(ColumnNames.Natureza_pj) Then
 					BusinessInfo.Natureza_pj = Me.Natureza_pj
 				End If
 			
-                If Me.IsColumnNull(ColumnNames.OptanteSimples_pj) Then
-					Me.SetColumnNull(ColumnNames.OptanteSimples_pj)
-				Else
+                If Not Me.IsColumnNull(ColumnNames.OptanteSimples_pj) Then
 					BusinessInfo.OptanteSimples_pj = Me.OptanteSimples_pj
 				End If
 			
-                If Me.IsColumnNull(ColumnNames.ANS_pj) Then
-					Me.SetColumnNull(ColumnNames.ANS_pj)
-				Else
+                If Not Me.IsColumnNull(ColumnNames.ANS_pj) Then
 					BusinessInfo.ANS_pj = Me.ANS_pj
 				End If
 

@@ -572,21 +572,15 @@ Public MustInherit Class _PesLogAudit
             objInfo.UsrCad_PLog = Me.UsrCad_PLog
             ' Null optional codes are not assigned, so the info object keeps its own default for
             ' them.
-            If MyBase.IsColumnNull("CodPes_PLog") Then
-                MyBase.SetColumnNull("CodPes_PLog")
-            Else
+            If Not MyBase.IsColumnNull("CodPes_PLog") Then
                 objInfo.CodPes_PLog = Me.CodPes_PLog
             End If
             objInfo.DtCad_PLog = Me.DtCad_PLog
             objInfo.Acao_PLog = Me.Acao_PLog
-            If MyBase.IsColumnNull("CodProspect_PLog") Then
-                MyBase.SetColumnNull("CodProspect_PLog")
-            Else
+            If Not MyBase.IsColumnNull("CodProspect_PLog") Then
                 objInfo.CodProspect_PLog = Me.CodProspect_PLog
             End If
-            If MyBase.IsColumnNull("CodClgpd_Plog") Then
-                MyBase.SetColumnNull("CodClgpd_Plog")
-            Else
+            If Not MyBase.IsColumnNull("CodClgpd_Plog") Then
                 objInfo.CodClgpd_Plog = Me.CodClgpd_Plog
             End If
         End If

@@ -1398,14 +1398,10 @@ Public MustInherit Class _PesSGQ
                 objPesSGQInfo.CodPessoas_pes = Me.CodPessoas_pes
 				' A null QualiFor_pes or Audi_pes is not copied, so the info keeps whatever it
 				' held when it was created.
-				If (IsColumnNull(ColumnNames.QualiFor_pes)) Then
-                    SetColumnNull(ColumnNames.QualiFor_pes)
-				Else
+				If Not IsColumnNull(ColumnNames.QualiFor_pes) Then
                     objPesSGQInfo.QualiFor_pes = Me.QualiFor_pes
 				End If
-				If (IsColumnNull(ColumnNames.Audi_pes)) Then
-                    SetColumnNull(ColumnNames.Audi_pes)
-				Else
+				If Not IsColumnNull(ColumnNames.Audi_pes) Then
                     objPesSGQInfo.Audi_pes = Me.Audi_pes
 				End If
                 objPesSGQInfo.Emp_pes = Me.Emp_pes

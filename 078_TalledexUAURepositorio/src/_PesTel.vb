@@ -1342,21 +1342,15 @@ Public MustInherit Class _PesTel
 			
             ' A null column is left unset on the returned info, so the info's own null check still
             ' sees it as null.
-            If (MyBase.IsColumnNull("Ram_tel")) Then
-                MyBase.SetColumnNull("Ram_tel")
-            Else
+            If Not MyBase.IsColumnNull("Ram_tel") Then
 				objPesTelInfo.Ram_tel = Me.Ram_tel
 			End If
                
-            If (MyBase.IsColumnNull("Tipo_tel")) Then
-                MyBase.SetColumnNull("Tipo_tel")
-            Else
+            If Not MyBase.IsColumnNull("Tipo_tel") Then
 				objPesTelInfo.Tipo_tel = Me.Tipo_tel
 			End If
                
-            If (MyBase.IsColumnNull("Principal_tel")) Then
-                MyBase.SetColumnNull("Principal_tel")
-            Else
+            If Not MyBase.IsColumnNull("Principal_tel") Then
 				objPesTelInfo.Principal_tel = Me.Principal_tel
 			End If
                                                                           	

@@ -3886,139 +3886,94 @@ Public MustInherit Class _Pessoas
             ' Every other column is copied only when it is not NULL.
             objPessoasInfo.Cod_pes = Me.Cod_pes
 
-            ' For a NULL column the info field is left unassigned. The SetColumnNull call acts
-            ' on this entity's own row, which already holds NULL there.
-            If Me.IsColumnNull(ColumnNames.Nome_pes) Then
-                Me.SetColumnNull(ColumnNames.Nome_pes)
-            Else
+            ' For a NULL column the info field is left unassigned.
+            If Not Me.IsColumnNull(ColumnNames.Nome_pes) Then
                 objPessoasInfo.Nome_pes = Me.Nome_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Tipo_pes) Then
-                Me.SetColumnNull(ColumnNames.Tipo_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_pes) Then
                 objPessoasInfo.Tipo_pes = Me.Tipo_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Cpf_pes) Then
-                Me.SetColumnNull(ColumnNames.Cpf_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Cpf_pes) Then
                 objPessoasInfo.Cpf_pes = Me.Cpf_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Dtcad_pes) Then
-                Me.SetColumnNull(ColumnNames.Dtcad_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Dtcad_pes) Then
                 objPessoasInfo.Dtcad_pes = Me.Dtcad_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Dtnasc_pes) Then
-                Me.SetColumnNull(ColumnNames.Dtnasc_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Dtnasc_pes) Then
                 objPessoasInfo.Dtnasc_pes = Me.Dtnasc_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.IntExt_pes) Then
-                Me.SetColumnNull(ColumnNames.IntExt_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.IntExt_pes) Then
                 objPessoasInfo.IntExt_pes = Me.IntExt_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.UsrCad_pes) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_pes) Then
                 objPessoasInfo.UsrCad_pes = Me.UsrCad_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.UsrAlt_pes) Then
-                Me.SetColumnNull(ColumnNames.UsrAlt_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrAlt_pes) Then
                 objPessoasInfo.UsrAlt_pes = Me.UsrAlt_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Status_pes) Then
-                Me.SetColumnNull(ColumnNames.Status_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Status_pes) Then
                 objPessoasInfo.Status_pes = Me.Status_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Tratamento_pes) Then
-                Me.SetColumnNull(ColumnNames.Tratamento_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tratamento_pes) Then
                 objPessoasInfo.Tratamento_pes = Me.Tratamento_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Email_pes) Then
-                Me.SetColumnNull(ColumnNames.Email_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Email_pes) Then
                 objPessoasInfo.Email_pes = Me.Email_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.EndWWW_pes) Then
-                Me.SetColumnNull(ColumnNames.EndWWW_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EndWWW_pes) Then
                 objPessoasInfo.EndWWW_pes = Me.EndWWW_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Matricula_Pes) Then
-                Me.SetColumnNull(ColumnNames.Matricula_Pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Matricula_Pes) Then
                 objPessoasInfo.Matricula_Pes = Me.Matricula_Pes
             End If
 
             objPessoasInfo.AtInat_pes = Me.AtInat_pes
 
-            If Me.IsColumnNull(ColumnNames.DataAlt_pes) Then
-                Me.SetColumnNull(ColumnNames.DataAlt_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataAlt_pes) Then
                 objPessoasInfo.DataAlt_pes = Me.DataAlt_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.NomeFant_Pes) Then
-                Me.SetColumnNull(ColumnNames.NomeFant_Pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NomeFant_Pes) Then
                 objPessoasInfo.NomeFant_Pes = Me.NomeFant_Pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Anexos_pes) Then
-                Me.SetColumnNull(ColumnNames.Anexos_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_pes) Then
                 objPessoasInfo.Anexos_pes = Me.Anexos_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.InscrMunic_pes) Then
-                Me.SetColumnNull(ColumnNames.InscrMunic_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.InscrMunic_pes) Then
                 objPessoasInfo.InscrMunic_pes = Me.InscrMunic_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Inscrest_pes) Then
-                Me.SetColumnNull(ColumnNames.Inscrest_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Inscrest_pes) Then
                 objPessoasInfo.Inscrest_pes = Me.Inscrest_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Login_pes) Then
-                Me.SetColumnNull(ColumnNames.Login_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Login_pes) Then
                 objPessoasInfo.Login_pes = Me.Login_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.Senha_pes) Then
-                Me.SetColumnNull(ColumnNames.Senha_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Senha_pes) Then
                 objPessoasInfo.Senha_pes = Me.Senha_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.CNAE_pes) Then
-                Me.SetColumnNull(ColumnNames.CNAE_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CNAE_pes) Then
                 objPessoasInfo.CNAE_pes = Me.CNAE_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.DataCadPortal_pes) Then
-                Me.SetColumnNull(ColumnNames.DataCadPortal_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataCadPortal_pes) Then
                 objPessoasInfo.DataCadPortal_pes = Me.DataCadPortal_pes
             End If
 
@@ -4026,21 +3981,15 @@ Public MustInherit Class _Pessoas
 
             objPessoasInfo.HabilitadoRiscoSacado_pes = Me.HabilitadoRiscoSacado_pes
 
-            If Me.IsColumnNull(ColumnNames.CEI_Pes) Then
-                Me.SetColumnNull(ColumnNames.CEI_Pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CEI_Pes) Then
                 objPessoasInfo.CEI_Pes = Me.CEI_Pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.IntegradoEDI_pes) Then
-                Me.SetColumnNull(ColumnNames.IntegradoEDI_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.IntegradoEDI_pes) Then
                 objPessoasInfo.IntegradoEDI_pes = Me.IntegradoEDI_pes
             End If
 
-            If Me.IsColumnNull(ColumnNames.BloqueioLgpd_Pes) Then
-                Me.SetColumnNull(ColumnNames.BloqueioLgpd_Pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.BloqueioLgpd_Pes) Then
                 objPessoasInfo.BloqueioLgpd_Pes = Me.BloqueioLgpd_Pes
             End If
 

@@ -1902,54 +1902,34 @@ Public MustInherit Class _PessoasDoc
 			objPessoasDocInfo.Registro_Doc = Me.Registro_Doc
 			' A null column leaves the matching property of the info object at its default
 			' instead of copying a value.
-			If Me.IsColumnNull(ColumnNames.OrgaoEmissor_Doc) Then
-				Me.SetColumnNull(ColumnNames.OrgaoEmissor_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.OrgaoEmissor_Doc) Then
 				objPessoasDocInfo.OrgaoEmissor_Doc = Me.OrgaoEmissor_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.CodNacao_Doc) Then
-				Me.SetColumnNull(ColumnNames.CodNacao_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodNacao_Doc) Then
 				objPessoasDocInfo.CodNacao_Doc = Me.CodNacao_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.UF_Doc) Then
-				Me.SetColumnNull(ColumnNames.UF_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UF_Doc) Then
 				objPessoasDocInfo.UF_Doc = Me.UF_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.DataEmissao_Doc) Then
-				Me.SetColumnNull(ColumnNames.DataEmissao_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataEmissao_Doc) Then
 				objPessoasDocInfo.DataEmissao_Doc = Me.DataEmissao_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.DataValidade_Doc) Then
-				Me.SetColumnNull(ColumnNames.DataValidade_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataValidade_Doc) Then
 				objPessoasDocInfo.DataValidade_Doc = Me.DataValidade_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.Categoria_Doc) Then
-				Me.SetColumnNull(ColumnNames.Categoria_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Categoria_Doc) Then
 				objPessoasDocInfo.Categoria_Doc = Me.Categoria_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.ZonaEleit_Doc) Then
-				Me.SetColumnNull(ColumnNames.ZonaEleit_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ZonaEleit_Doc) Then
 				objPessoasDocInfo.ZonaEleit_Doc = Me.ZonaEleit_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.Secao_Doc) Then
-				Me.SetColumnNull(ColumnNames.Secao_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Secao_Doc) Then
 				objPessoasDocInfo.Secao_Doc = Me.Secao_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.TipoEntClasse_Doc) Then
-				Me.SetColumnNull(ColumnNames.TipoEntClasse_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.TipoEntClasse_Doc) Then
 				objPessoasDocInfo.TipoEntClasse_Doc = Me.TipoEntClasse_Doc
 			End If
-			If Me.IsColumnNull(ColumnNames.SeqConselho_Doc) Then
-				Me.SetColumnNull(ColumnNames.SeqConselho_Doc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.SeqConselho_Doc) Then
 				objPessoasDocInfo.SeqConselho_Doc = Me.SeqConselho_Doc
 			End If
 			objPessoasDocInfo.DataAlt_Doc = Me.DataAlt_Doc

@@ -2032,65 +2032,47 @@ Public MustInherit Class _PessoasRNE
 
             ' For a null column the matching info member is left at its default rather than
             ' assigned.
-            If Me.IsColumnNull("RegEstrangeiro_Rne") Then
-                Me.SetColumnNull("RegEstrangeiro_Rne")
-            Else
+            If Not Me.IsColumnNull("RegEstrangeiro_Rne") Then
             
                 objInfo.RegEstrangeiro_Rne = Me.RegEstrangeiro_Rne
             End If
 
-            If Me.IsColumnNull("OrgaoEmissor_Rne") Then
-                Me.SetColumnNull("OrgaoEmissor_Rne")
-            Else
+            If Not Me.IsColumnNull("OrgaoEmissor_Rne") Then
             
                 objInfo.OrgaoEmissor_Rne = Me.OrgaoEmissor_Rne
             End If
 
-            If Me.IsColumnNull("DataExpedicao_Rne") Then
-                Me.SetColumnNull("DataExpedicao_Rne")
-            Else
+            If Not Me.IsColumnNull("DataExpedicao_Rne") Then
             
                 objInfo.DataExpedicao_Rne = Me.DataExpedicao_Rne
             End If
 
-            If Me.IsColumnNull("DataChegadaEstrangeiro_Rne") Then
-                Me.SetColumnNull("DataChegadaEstrangeiro_Rne")
-            Else
+            If Not Me.IsColumnNull("DataChegadaEstrangeiro_Rne") Then
             
                 objInfo.DataChegadaEstrangeiro_Rne = Me.DataChegadaEstrangeiro_Rne
             End If
 
-            If Me.IsColumnNull("DataNaturEstrangeiro_Rne") Then
-                Me.SetColumnNull("DataNaturEstrangeiro_Rne")
-            Else
+            If Not Me.IsColumnNull("DataNaturEstrangeiro_Rne") Then
             
                 objInfo.DataNaturEstrangeiro_Rne = Me.DataNaturEstrangeiro_Rne
             End If
 
-            If Me.IsColumnNull("PortariaNaturalizacao_Rne") Then
-                Me.SetColumnNull("PortariaNaturalizacao_Rne")
-            Else
+            If Not Me.IsColumnNull("PortariaNaturalizacao_Rne") Then
             
                 objInfo.PortariaNaturalizacao_Rne = Me.PortariaNaturalizacao_Rne
             End If
 
-            If Me.IsColumnNull("CasadoBrasileiro_Rne") Then
-                Me.SetColumnNull("CasadoBrasileiro_Rne")
-            Else
+            If Not Me.IsColumnNull("CasadoBrasileiro_Rne") Then
             
                 objInfo.CasadoBrasileiro_Rne = Me.CasadoBrasileiro_Rne
             End If
 
-            If Me.IsColumnNull("FilhoBrasileiro_Rne") Then
-                Me.SetColumnNull("FilhoBrasileiro_Rne")
-            Else
+            If Not Me.IsColumnNull("FilhoBrasileiro_Rne") Then
             
                 objInfo.FilhoBrasileiro_Rne = Me.FilhoBrasileiro_Rne
             End If
 
-            If Me.IsColumnNull("NacaoOrigem_Rne") Then
-                Me.SetColumnNull("NacaoOrigem_Rne")
-            Else
+            If Not Me.IsColumnNull("NacaoOrigem_Rne") Then
             
                 objInfo.NacaoOrigem_Rne = Me.NacaoOrigem_Rne
             End If
@@ -2100,23 +2082,17 @@ Public MustInherit Class _PessoasRNE
             objInfo.DataAlt_Rne = Me.DataAlt_Rne
             objInfo.UsrAlt_Rne = Me.UsrAlt_Rne
 
-            If Me.IsColumnNull("NumCid_Rne") Then
-                Me.SetColumnNull("NumCid_Rne")
-            Else
+            If Not Me.IsColumnNull("NumCid_Rne") Then
             
                 objInfo.NumCid_Rne = Me.NumCid_Rne
             End If
 
-            If Me.IsColumnNull("TmpResidImigrante_Rne") Then
-                Me.SetColumnNull("TmpResidImigrante_Rne")
-            Else
+            If Not Me.IsColumnNull("TmpResidImigrante_Rne") Then
             
                 objInfo.TmpResidImigrante_Rne = Me.TmpResidImigrante_Rne
             End If
 
-            If Me.IsColumnNull("CondIngImigrante_Rne") Then
-                Me.SetColumnNull("CondIngImigrante_Rne")
-            Else
+            If Not Me.IsColumnNull("CondIngImigrante_Rne") Then
             
                 objInfo.CondIngImigrante_Rne = Me.CondIngImigrante_Rne
             End If

@@ -2988,39 +2988,27 @@ Public MustInherit Class _PixParametroCob
 
 			' A NULL column leaves the matching Info property at whatever a new
 			' PixParametroCobInfo holds.
-			If MyBase.IsColumnNull(ColumnNames.UrlWebhook_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.UrlWebhook_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UrlWebhook_Ppc) Then
 				objPixParametroCobInfo.UrlWebhook_Ppc = Me.UrlWebhook_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.CorFundoCobImpressa_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.CorFundoCobImpressa_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CorFundoCobImpressa_Ppc) Then
 				objPixParametroCobInfo.CorFundoCobImpressa_Ppc = Me.CorFundoCobImpressa_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.CorFonteCobImpressa_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.CorFonteCobImpressa_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CorFonteCobImpressa_Ppc) Then
 				objPixParametroCobInfo.CorFonteCobImpressa_Ppc = Me.CorFonteCobImpressa_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.LogoBase64_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.LogoBase64_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.LogoBase64_Ppc) Then
 				objPixParametroCobInfo.LogoBase64_Ppc = Me.LogoBase64_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.YourClientId_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.YourClientId_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.YourClientId_Ppc) Then
 				objPixParametroCobInfo.YourClientId_Ppc = Me.YourClientId_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.YourClientSecret_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.YourClientSecret_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.YourClientSecret_Ppc) Then
 				objPixParametroCobInfo.YourClientSecret_Ppc = Me.YourClientSecret_Ppc
 			End If
 
@@ -3030,51 +3018,35 @@ Public MustInherit Class _PixParametroCob
 
 			objPixParametroCobInfo.Conta_Ppc = Me.Conta_Ppc
 
-			If MyBase.IsColumnNull(ColumnNames.Chave_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.Chave_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Chave_Ppc) Then
 				objPixParametroCobInfo.Chave_Ppc = Me.Chave_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.NumPadraoEmail_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.NumPadraoEmail_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumPadraoEmail_Ppc) Then
 				objPixParametroCobInfo.NumPadraoEmail_Ppc = Me.NumPadraoEmail_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.CertificadoDigitalP12_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.CertificadoDigitalP12_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CertificadoDigitalP12_Ppc) Then
 				objPixParametroCobInfo.CertificadoDigitalP12_Ppc = Me.CertificadoDigitalP12_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.DataCriacaoCert_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.DataCriacaoCert_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataCriacaoCert_Ppc) Then
 				objPixParametroCobInfo.DataCriacaoCert_Ppc = Me.DataCriacaoCert_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.TokenCertificado_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.TokenCertificado_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.TokenCertificado_Ppc) Then
 				objPixParametroCobInfo.TokenCertificado_Ppc = Me.TokenCertificado_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.UsrCadCertificado_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.UsrCadCertificado_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrCadCertificado_Ppc) Then
 				objPixParametroCobInfo.UsrCadCertificado_Ppc = Me.UsrCadCertificado_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.DiasExpiracaoPix_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.DiasExpiracaoPix_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DiasExpiracaoPix_Ppc) Then
 				objPixParametroCobInfo.DiasExpiracaoPix_Ppc = Me.DiasExpiracaoPix_Ppc
 			End If
 
-			If MyBase.IsColumnNull(ColumnNames.DataAtualizacaoCert_Ppc) Then
-				MyBase.SetColumnNull(ColumnNames.DataAtualizacaoCert_Ppc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataAtualizacaoCert_Ppc) Then
 				objPixParametroCobInfo.DataAtualizacaoCert_Ppc = Me.DataAtualizacaoCert_Ppc
 			End If
 

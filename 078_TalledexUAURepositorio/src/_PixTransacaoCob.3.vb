@@ -230,76 +230,50 @@ Partial Public MustInherit Class _PixTransacaoCob
             _PixTransacaoCobInfo.UsrCad_ptc = Me.UsrCad_ptc
             _PixTransacaoCobInfo.DataCriacao_ptc = Me.DataCriacao_ptc
             _PixTransacaoCobInfo.StatusPixCob_Ptc = Me.StatusPixCob_Ptc
-            If Me.IsColumnNull("UrlPayloadLocation_Ptc") Then
-                Me.SetColumnNull("UrlPayloadLocation_Ptc")
-            Else
+            If Not Me.IsColumnNull("UrlPayloadLocation_Ptc") Then
                 _PixTransacaoCobInfo.UrlPayloadLocation_Ptc = Me.UrlPayloadLocation_Ptc
             End If
             _PixTransacaoCobInfo.JsonRegistro_Ptc = Me.JsonRegistro_Ptc
-            If Me.IsColumnNull("Endtoendid_Ptc") Then
-                Me.SetColumnNull("Endtoendid_Ptc")
-            Else
+            If Not Me.IsColumnNull("Endtoendid_Ptc") Then
                 _PixTransacaoCobInfo.Endtoendid_Ptc = Me.Endtoendid_Ptc
             End If
-            If Me.IsColumnNull("ValorPago_Ptc") Then
-                Me.SetColumnNull("ValorPago_Ptc")
-            Else
+            If Not Me.IsColumnNull("ValorPago_Ptc") Then
                 _PixTransacaoCobInfo.ValorPago_Ptc = Me.ValorPago_Ptc
             End If
-            If Me.IsColumnNull("DataHoraPagamento_Ptc") Then
-                Me.SetColumnNull("DataHoraPagamento_Ptc")
-            Else
+            If Not Me.IsColumnNull("DataHoraPagamento_Ptc") Then
                 _PixTransacaoCobInfo.DataHoraPagamento_Ptc = Me.DataHoraPagamento_Ptc
             End If
-            If Me.IsColumnNull("InfoPagador_Ptc") Then
-                Me.SetColumnNull("InfoPagador_Ptc")
-            Else
+            If Not Me.IsColumnNull("InfoPagador_Ptc") Then
                 _PixTransacaoCobInfo.InfoPagador_Ptc = Me.InfoPagador_Ptc
             End If
-            If Me.IsColumnNull("CpfCnpjPagador_Ptc") Then
-                Me.SetColumnNull("CpfCnpjPagador_Ptc")
-            Else
+            If Not Me.IsColumnNull("CpfCnpjPagador_Ptc") Then
                 _PixTransacaoCobInfo.CpfCnpjPagador_Ptc = Me.CpfCnpjPagador_Ptc
             End If
-            If Me.IsColumnNull("NomePagador_Ptc") Then
-                Me.SetColumnNull("NomePagador_Ptc")
-            Else
+            If Not Me.IsColumnNull("NomePagador_Ptc") Then
                 _PixTransacaoCobInfo.NomePagador_Ptc = Me.NomePagador_Ptc
             End If
-            If Me.IsColumnNull("DataCancelamento_Ptc") Then
-                Me.SetColumnNull("DataCancelamento_Ptc")
-            Else
+            If Not Me.IsColumnNull("DataCancelamento_Ptc") Then
                 _PixTransacaoCobInfo.DataCancelamento_Ptc = Me.DataCancelamento_Ptc
             End If
-            If Me.IsColumnNull("UsrCancelamento_Ptc") Then
-                Me.SetColumnNull("UsrCancelamento_Ptc")
-            Else
+            If Not Me.IsColumnNull("UsrCancelamento_Ptc") Then
                 _PixTransacaoCobInfo.UsrCancelamento_Ptc = Me.UsrCancelamento_Ptc
             End If
             _PixTransacaoCobInfo.DataVencimento_Ptc = Me.DataVencimento_Ptc
             _PixTransacaoCobInfo.ExpiracaoSegundos_Ptc = Me.ExpiracaoSegundos_Ptc
             _PixTransacaoCobInfo.ClienteVen_Ptc = Me.ClienteVen_Ptc
             _PixTransacaoCobInfo.DataCriacaoShort_Ptc = Me.DataCriacaoShort_Ptc
-            If Me.IsColumnNull("QRCodeBase64_Ptc") Then
-                Me.SetColumnNull("QRCodeBase64_Ptc")
-            Else
+            If Not Me.IsColumnNull("QRCodeBase64_Ptc") Then
                 _PixTransacaoCobInfo.QRCodeBase64_Ptc = Me.QRCodeBase64_Ptc
             End If
             _PixTransacaoCobInfo.ValorTotalCob_Ptc = Me.ValorTotalCob_Ptc
             _PixTransacaoCobInfo.NumPadraoCob_Ptc = Me.NumPadraoCob_Ptc
-            If Me.IsColumnNull("DescricaoInfoAdicionais_Ptc") Then
-                Me.SetColumnNull("DescricaoInfoAdicionais_Ptc")
-            Else
+            If Not Me.IsColumnNull("DescricaoInfoAdicionais_Ptc") Then
                 _PixTransacaoCobInfo.DescricaoInfoAdicionais_Ptc = Me.DescricaoInfoAdicionais_Ptc
             End If
-            If Me.IsColumnNull("PixCopiaCola_Ptc") Then
-                Me.SetColumnNull("PixCopiaCola_Ptc")
-            Else
+            If Not Me.IsColumnNull("PixCopiaCola_Ptc") Then
                 _PixTransacaoCobInfo.PixCopiaCola_Ptc = Me.PixCopiaCola_Ptc
             End If
-            If Me.IsColumnNull("JsonRetornoPagamento_Ptc") Then
-                Me.SetColumnNull("JsonRetornoPagamento_Ptc")
-            Else
+            If Not Me.IsColumnNull("JsonRetornoPagamento_Ptc") Then
                 _PixTransacaoCobInfo.JsonRetornoPagamento_Ptc = Me.JsonRetornoPagamento_Ptc
             End If
             _PixTransacaoCobInfo.DataCalculo_Ptc = Me.DataCalculo_Ptc

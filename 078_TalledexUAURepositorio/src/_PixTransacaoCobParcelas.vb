@@ -783,15 +783,11 @@ Public MustInherit Class _PixTransacaoCobParcelas
 
 			' A null amount leaves the info's field unassigned, so the caller sees the info's own
 			' default for it instead of a value read from a null column.
-			If Me.IsColumnNull(_PixTransacaoCobParcelas.ColumnNames.ValorAcrecimo_Ptcp) Then
-				Me.SetColumnNull(_PixTransacaoCobParcelas.ColumnNames.ValorAcrecimo_Ptcp)
-			Else
+			If Not Me.IsColumnNull(_PixTransacaoCobParcelas.ColumnNames.ValorAcrecimo_Ptcp) Then
 				objPixTransacaoCobParcelasInfo.ValorAcrecimo_Ptcp = Me.ValorAcrecimo_Ptcp
 			End If
 
-			If Me.IsColumnNull(_PixTransacaoCobParcelas.ColumnNames.ValorDesconto_Ptcp) Then
-				Me.SetColumnNull(_PixTransacaoCobParcelas.ColumnNames.ValorDesconto_Ptcp)
-			Else
+			If Not Me.IsColumnNull(_PixTransacaoCobParcelas.ColumnNames.ValorDesconto_Ptcp) Then
 				objPixTransacaoCobParcelasInfo.ValorDesconto_Ptcp = Me.ValorDesconto_Ptcp
 			End If
 		End If

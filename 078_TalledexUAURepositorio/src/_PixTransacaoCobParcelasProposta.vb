@@ -748,16 +748,11 @@ Public MustInherit Class _PixTransacaoCobParcelasProposta
 			objInfo.DataVencimento_Ptcpp = Me.DataVencimento_Ptcpp
 			objInfo.ValorParcela_Ptcpp = Me.ValorParcela_Ptcpp
 			objInfo.Antecipacao_Ptcpp = Me.Antecipacao_Ptcpp
-			' For a null column, SetColumnNull acts on this entity's row, not on objInfo.
-			' objInfo's addition or discount is then left at its own initial value.
-			If MyBase.IsColumnNull(ColumnNames.ValorAcrescimo_Ptcpp) Then
-				MyBase.SetColumnNull(ColumnNames.ValorAcrescimo_Ptcpp)
-			Else
+			' For a null column, objInfo's addition or discount is left at its own initial value.
+			If Not MyBase.IsColumnNull(ColumnNames.ValorAcrescimo_Ptcpp) Then
 				objInfo.ValorAcrescimo_Ptcpp = Me.ValorAcrescimo_Ptcpp
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ValorDesconto_Ptcpp) Then
-				MyBase.SetColumnNull(ColumnNames.ValorDesconto_Ptcpp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValorDesconto_Ptcpp) Then
 				objInfo.ValorDesconto_Ptcpp = Me.ValorDesconto_Ptcpp
 			End If
 		End If

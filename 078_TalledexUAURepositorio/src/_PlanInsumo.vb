@@ -1795,9 +1795,7 @@ Public MustInherit Class _PlanInsumo
 
             ' A null Origem_pi on the current row leaves the info's Origem_pi unassigned,
             ' instead of reading it through the typed getter.
-            If Me.IsColumnNull(ColumnNames.Origem_pi) Then
-                MyBase.SetColumnNull(ColumnNames.Origem_pi)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Origem_pi) Then
                 objPlanInsumoInfo.Origem_pi = Me.Origem_pi
             End If
         End If

@@ -2738,64 +2738,40 @@ Private Class MyFields
 			objInfo.Prod_ppl = Prod_ppl
 			objInfo.Contrato_ppl = Contrato_ppl
 			objInfo.Item_ppl = Item_ppl
-			If MyBase.IsColumnNull("Dini_ppl") Then
-                MyBase.SetColumnNull("Dini_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Dini_ppl") Then
 				objInfo.Dini_ppl = Dini_ppl
 			End If
-			If MyBase.IsColumnNull("Dfim_ppl") Then
-                MyBase.SetColumnNull("Dfim_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Dfim_ppl") Then
 				objInfo.Dfim_ppl = Dfim_ppl
 			End If
-			If MyBase.IsColumnNull("Descricao_ppl") Then
-                MyBase.SetColumnNull("Descricao_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Descricao_ppl") Then
 				objInfo.Descricao_ppl = Descricao_ppl
 			End If
-			If MyBase.IsColumnNull("Unid_ppl") Then
-                MyBase.SetColumnNull("Unid_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Unid_ppl") Then
 				objInfo.Unid_ppl = Unid_ppl
 			End If
-			If MyBase.IsColumnNull("Qtde_ppl") Then
-                MyBase.SetColumnNull("Qtde_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Qtde_ppl") Then
 				objInfo.Qtde_ppl = Qtde_ppl
 			End If
-			If MyBase.IsColumnNull("QtdeVen_ppl") Then
-                MyBase.SetColumnNull("QtdeVen_ppl")
-            Else
+			If Not MyBase.IsColumnNull("QtdeVen_ppl") Then
 				objInfo.QtdeVen_ppl = QtdeVen_ppl
 			End If
-			If MyBase.IsColumnNull("Controle_ppl") Then
-                MyBase.SetColumnNull("Controle_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Controle_ppl") Then
 				objInfo.Controle_ppl = Controle_ppl
 			End If
-			If MyBase.IsColumnNull("Tipo_ppl") Then
-                MyBase.SetColumnNull("Tipo_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Tipo_ppl") Then
 				objInfo.Tipo_ppl = Tipo_ppl
 			End If
-			If MyBase.IsColumnNull("CodPes_ppl") Then
-                MyBase.SetColumnNull("CodPes_ppl")
-            Else
+			If Not MyBase.IsColumnNull("CodPes_ppl") Then
 				objInfo.CodPes_ppl = CodPes_ppl
 			End If
-			If MyBase.IsColumnNull("Anexos_ppl") Then
-                MyBase.SetColumnNull("Anexos_ppl")
-            Else
+			If Not MyBase.IsColumnNull("Anexos_ppl") Then
 				objInfo.Anexos_ppl = Anexos_ppl
 			End If
-			If MyBase.IsColumnNull("PorcentComissao_ppl") Then
-                MyBase.SetColumnNull("PorcentComissao_ppl")
-            Else
+			If Not MyBase.IsColumnNull("PorcentComissao_ppl") Then
 				objInfo.PorcentComissao_ppl = PorcentComissao_ppl
 			End If
-			If MyBase.IsColumnNull("CatProd_ppl") Then
-                MyBase.SetColumnNull("CatProd_ppl")
-            Else
+			If Not MyBase.IsColumnNull("CatProd_ppl") Then
 				objInfo.CatProd_ppl = CatProd_ppl
 			End If
 			objInfo.ProdutoRateioPadrao_ppl = ProdutoRateioPadrao_ppl

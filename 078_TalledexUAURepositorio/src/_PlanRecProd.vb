@@ -2252,19 +2252,13 @@ If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
 .Parcela_pr = Me.Parcela_pr
 ' A null column is left unassigned in the returned info, so it keeps the info's
 ' default value.
-If Me.IsColumnNull("Data_Pr") Then
-	Me.SetColumnNull("Data_Pr")
-Else
+If Not Me.IsColumnNull("Data_Pr") Then
 	.Data_Pr = Me.Data_Pr
 End If
-If Me.IsColumnNull("Valor_Pr") Then
-	Me.SetColumnNull("Valor_Pr")
-Else
+If Not Me.IsColumnNull("Valor_Pr") Then
 	.Valor_Pr = Me.Valor_Pr
 End If
-If Me.IsColumnNull("ValorReaj_Pr") Then
-	Me.SetColumnNull("ValorReaj_Pr")
-Else
+If Not Me.IsColumnNull("ValorReaj_Pr") Then
 	.ValorReaj_Pr = Me.ValorReaj_Pr
 End If
 End If

@@ -1487,24 +1487,16 @@ Public MustInherit Class _PlanServ
             ' A NULL column is left at its default in the returned info, because the
             ' assignment is skipped. Callers can't tell NULL apart from the default by looking
             ' at informacao alone.
-            If Me.IsColumnNull("Qdade_pls") Then
-                MyBase.SetColumnNull("Qdade_pls")
-            Else
+            If Not Me.IsColumnNull("Qdade_pls") Then
                 informacao.Qdade_pls = Qdade_pls
             End If
-            If Me.IsColumnNull("Dini_pls") Then
-                MyBase.SetColumnNull("Dini_pls")
-            Else
+            If Not Me.IsColumnNull("Dini_pls") Then
                 informacao.Dini_pls = Dini_pls
             End If
-            If Me.IsColumnNull("Dfim_pls") Then
-                MyBase.SetColumnNull("Dfim_pls")
-            Else
+            If Not Me.IsColumnNull("Dfim_pls") Then
                 informacao.Dfim_pls = Dfim_pls
             End If
-            If Me.IsColumnNull("Anexos_pls") Then
-                MyBase.SetColumnNull("Anexos_pls")
-            Else
+            If Not Me.IsColumnNull("Anexos_pls") Then
                 informacao.Anexos_pls = Anexos_pls
             End If
 

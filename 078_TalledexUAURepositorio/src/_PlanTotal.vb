@@ -3228,73 +3228,47 @@ Public MustInherit Class _PlanTotal
             objEmp.Id_plt = Me.Id_plt
             ' When a column is null on the current row, the matching field of objEmp is not
             ' assigned and keeps its PlanTotalInfo default value.
-            If Me.IsColumnNull(ColumnNames.Descr_plt) Then
-                Me.SetColumnNull(ColumnNames.Descr_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Descr_plt) Then
                 objEmp.Descr_plt = Me.Descr_plt
             End If
-            If Me.IsColumnNull(ColumnNames.CodGrupo_plt) Then
-                Me.SetColumnNull(ColumnNames.CodGrupo_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodGrupo_plt) Then
                 objEmp.CodGrupo_plt = Me.CodGrupo_plt
             End If
-            If Me.IsColumnNull(ColumnNames.G1g2_plt) Then
-                Me.SetColumnNull(ColumnNames.G1g2_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.G1g2_plt) Then
                 objEmp.G1g2_plt = Me.G1g2_plt
             End If
-            If Me.IsColumnNull(ColumnNames.DataIni_plt) Then
-                Me.SetColumnNull(ColumnNames.DataIni_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataIni_plt) Then
                 objEmp.DataIni_plt = Me.DataIni_plt
             End If
-            If Me.IsColumnNull(ColumnNames.DataFim_plt) Then
-                Me.SetColumnNull(ColumnNames.DataFim_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataFim_plt) Then
                 objEmp.DataFim_plt = Me.DataFim_plt
             End If
-            If Me.IsColumnNull(ColumnNames.ProdEq_plt) Then
-                Me.SetColumnNull(ColumnNames.ProdEq_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ProdEq_plt) Then
                 objEmp.ProdEq_plt = Me.ProdEq_plt
             End If
-            If Me.IsColumnNull(ColumnNames.Custo_plt) Then
-                Me.SetColumnNull(ColumnNames.Custo_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Custo_plt) Then
                 objEmp.Custo_plt = Me.Custo_plt
             End If
-            If Me.IsColumnNull(ColumnNames.Anexos_plt) Then
-                Me.SetColumnNull(ColumnNames.Anexos_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_plt) Then
                 objEmp.Anexos_plt = Me.Anexos_plt
             End If
-            If Me.IsColumnNull(ColumnNames.Qtde_plt) Then
-                Me.SetColumnNull(ColumnNames.Qtde_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Qtde_plt) Then
                 objEmp.Qtde_plt = Me.Qtde_plt
             End If
-            If Me.IsColumnNull(ColumnNames.Unid_plt) Then
-                Me.SetColumnNull(ColumnNames.Unid_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Unid_plt) Then
                 objEmp.Unid_plt = Me.Unid_plt
             End If
             ' RateioCRD_plt, Integrado_plt, AtInat_plt and TransfEntreInsumos_plt are read without
             ' a null check. A null in these columns reaches objEmp through the typed getter.
             objEmp.RateioCRD_plt = Me.RateioCRD_plt
-            If Me.IsColumnNull(ColumnNames.ValidarCusto_plt) Then
-                Me.SetColumnNull(ColumnNames.ValidarCusto_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ValidarCusto_plt) Then
                 objEmp.ValidarCusto_plt = Me.ValidarCusto_plt
             End If
-            If Me.IsColumnNull(ColumnNames.TipoControle_plt) Then
-                Me.SetColumnNull(ColumnNames.TipoControle_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoControle_plt) Then
                 objEmp.TipoControle_plt = Me.TipoControle_plt
             End If
             objEmp.Integrado_plt = Me.Integrado_plt
-            If Me.IsColumnNull(ColumnNames.CodExternoInteg_plt) Then
-                Me.SetColumnNull(ColumnNames.CodExternoInteg_plt)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodExternoInteg_plt) Then
                 objEmp.CodExternoInteg_plt = Me.CodExternoInteg_plt
             End If
             objEmp.AtInat_plt = Me.AtInat_plt

@@ -1006,51 +1006,33 @@ Public MustInherit Class _PlanVenProd
             info.Plano_pv = Me.Plano_pv
             info.NVen_pv = Me.NVen_pv
             info.DtVen_pv = Me.DtVen_pv
-            If MyBase.IsColumnNull("Qdade_pv") Then
-                MyBase.SetColumnNull("Qdade_pv")
-            Else
+            If Not MyBase.IsColumnNull("Qdade_pv") Then
                 info.Qdade_pv = Me.Qdade_pv
             End If
-            If MyBase.IsColumnNull("Preco_pv") Then
-                MyBase.SetColumnNull("Preco_pv")
-            Else
+            If Not MyBase.IsColumnNull("Preco_pv") Then
                 info.Preco_pv = Me.Preco_pv
             End If
-            If MyBase.IsColumnNull("QtdeVen_pv") Then
-                MyBase.SetColumnNull("QtdeVen_pv")
-            Else
+            If Not MyBase.IsColumnNull("QtdeVen_pv") Then
                 info.QtdeVen_pv = Me.QtdeVen_pv
             End If
-            If MyBase.IsColumnNull("ObraSi_pv") Then
-                MyBase.SetColumnNull("ObraSi_pv")
-            Else
+            If Not MyBase.IsColumnNull("ObraSi_pv") Then
                 info.ObraSi_pv = Me.ObraSi_pv
             End If
-            If MyBase.IsColumnNull("InsumoSI_pv") Then
-                MyBase.SetColumnNull("InsumoSI_pv")
-            Else
+            If Not MyBase.IsColumnNull("InsumoSI_pv") Then
                 info.InsumoSI_pv = Me.InsumoSI_pv
             End If
-            If MyBase.IsColumnNull("Anexos_pv") Then
-                MyBase.SetColumnNull("Anexos_pv")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_pv") Then
                 info.Anexos_pv = Me.Anexos_pv
             End If
             info.UsrCad_pv = Me.UsrCad_pv
             info.DataCad_pv = Me.DataCad_pv
-            If MyBase.IsColumnNull("EmpresaSi_pv") Then
-                MyBase.SetColumnNull("EmpresaSi_pv")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaSi_pv") Then
                 info.EmpresaSi_pv = Me.EmpresaSi_pv
             End If
-            If MyBase.IsColumnNull("NumVenda_pv") Then
-                MyBase.SetColumnNull("NumVenda_pv")
-            Else
+            If Not MyBase.IsColumnNull("NumVenda_pv") Then
                 info.NumVenda_pv = Me.NumVenda_pv
             End If
-            If MyBase.IsColumnNull("Status_pv") Then
-                MyBase.SetColumnNull("Status_pv")
-            Else
+            If Not MyBase.IsColumnNull("Status_pv") Then
                 info.Status_pv = Me.Status_pv
             End If
         End If

@@ -318,166 +318,113 @@ Partial Public MustInherit Class _Planilha
 			objPlanilhaInfo.Serv_pla = Me.Serv_pla
 			objPlanilhaInfo.Item_pla = Me.Item_pla
 
-			' The null branch acts on this entity, not on the result, and leaves the result's
-			' field unset.
-			If Me.IsColumnNull("Descr_pla") Then
-				Me.SetColumnNull("Descr_pla")
-			Else
+			' A null column leaves the result's field unset.
+			If Not Me.IsColumnNull("Descr_pla") Then
 				objPlanilhaInfo.Descr_pla = Me.Descr_pla
 			End If
 
-			If Me.IsColumnNull("Unid_pla") Then
-				Me.SetColumnNull("Unid_pla")
-			Else
+			If Not Me.IsColumnNull("Unid_pla") Then
 				objPlanilhaInfo.Unid_pla = Me.Unid_pla
 			End If
 
-			If Me.IsColumnNull("Prodeq_pla") Then
-				Me.SetColumnNull("Prodeq_pla")
-			Else
+			If Not Me.IsColumnNull("Prodeq_pla") Then
 				objPlanilhaInfo.Prodeq_pla = Me.Prodeq_pla
 			End If
 
-			If Me.IsColumnNull("Custo_pla") Then
-				Me.SetColumnNull("Custo_pla")
-			Else
+			If Not Me.IsColumnNull("Custo_pla") Then
 				objPlanilhaInfo.Custo_pla = Me.Custo_pla
 			End If
 
-			If Me.IsColumnNull("Qdade_pla") Then
-				Me.SetColumnNull("Qdade_pla")
-			Else
+			If Not Me.IsColumnNull("Qdade_pla") Then
 				objPlanilhaInfo.Qdade_pla = Me.Qdade_pla
 			End If
 
-			If Me.IsColumnNull("Dini_pla") Then
-				Me.SetColumnNull("Dini_pla")
-			Else
+			If Not Me.IsColumnNull("Dini_pla") Then
 				objPlanilhaInfo.Dini_pla = Me.Dini_pla
 			End If
 
-			If Me.IsColumnNull("Dfim_pla") Then
-				Me.SetColumnNull("Dfim_pla")
-			Else
+			If Not Me.IsColumnNull("Dfim_pla") Then
 				objPlanilhaInfo.Dfim_pla = Me.Dfim_pla
 			End If
 
-			If Me.IsColumnNull("BDI_pla") Then
-				Me.SetColumnNull("BDI_pla")
-			Else
+			If Not Me.IsColumnNull("BDI_pla") Then
 				objPlanilhaInfo.BDI_pla = Me.BDI_pla
 			End If
 
-			If Me.IsColumnNull("CustoPorcent_pla") Then
-				Me.SetColumnNull("CustoPorcent_pla")
-			Else
+			If Not Me.IsColumnNull("CustoPorcent_pla") Then
 				objPlanilhaInfo.CustoPorcent_pla = Me.CustoPorcent_pla
 			End If
 
-			If Me.IsColumnNull("CustoUnitMao_pla") Then
-				Me.SetColumnNull("CustoUnitMao_pla")
-			Else
+			If Not Me.IsColumnNull("CustoUnitMao_pla") Then
 				objPlanilhaInfo.CustoUnitMao_pla = Me.CustoUnitMao_pla
 			End If
 
-			If Me.IsColumnNull("CustoUnitEquip_pla") Then
-				Me.SetColumnNull("CustoUnitEquip_pla")
-			Else
+			If Not Me.IsColumnNull("CustoUnitEquip_pla") Then
 				objPlanilhaInfo.CustoUnitEquip_pla = Me.CustoUnitEquip_pla
 			End If
 
-			If Me.IsColumnNull("CustoUnitMat_pla") Then
-				Me.SetColumnNull("CustoUnitMat_pla")
-			Else
+			If Not Me.IsColumnNull("CustoUnitMat_pla") Then
 				objPlanilhaInfo.CustoUnitMat_pla = Me.CustoUnitMat_pla
 			End If
 
-			If Me.IsColumnNull("CustoUnitServ_pla") Then
-				Me.SetColumnNull("CustoUnitServ_pla")
-			Else
+			If Not Me.IsColumnNull("CustoUnitServ_pla") Then
 				objPlanilhaInfo.CustoUnitServ_pla = Me.CustoUnitServ_pla
 			End If
 
-			If Me.IsColumnNull("CustoUnit_pla") Then
-				Me.SetColumnNull("CustoUnit_pla")
-			Else
+			If Not Me.IsColumnNull("CustoUnit_pla") Then
 				objPlanilhaInfo.CustoUnit_pla = Me.CustoUnit_pla
 			End If
 
-			If Me.IsColumnNull("CustoTot_pla") Then
-				Me.SetColumnNull("CustoTot_pla")
-			Else
+			If Not Me.IsColumnNull("CustoTot_pla") Then
 				objPlanilhaInfo.CustoTot_pla = Me.CustoTot_pla
 			End If
 
-			If Me.IsColumnNull("CustoUnitTrans_pla") Then
-				Me.SetColumnNull("CustoUnitTrans_pla")
-			Else
+			If Not Me.IsColumnNull("CustoUnitTrans_pla") Then
 				objPlanilhaInfo.CustoUnitTrans_pla = Me.CustoUnitTrans_pla
 			End If
 
-			If Me.IsColumnNull("CivilPes_pla") Then
-				Me.SetColumnNull("CivilPes_pla")
-			Else
+			If Not Me.IsColumnNull("CivilPes_pla") Then
 				objPlanilhaInfo.CivilPes_pla = Me.CivilPes_pla
 			End If
 
-			If Me.IsColumnNull("Anexos_Pla") Then
-				Me.SetColumnNull("Anexos_Pla")
-			Else
+			If Not Me.IsColumnNull("Anexos_Pla") Then
 				objPlanilhaInfo.Anexos_Pla = Me.Anexos_Pla
 			End If
 
-			If Me.IsColumnNull("DescrDetalhe_Pla") Then
-				Me.SetColumnNull("DescrDetalhe_Pla")
-			Else
+			If Not Me.IsColumnNull("DescrDetalhe_Pla") Then
 				objPlanilhaInfo.DescrDetalhe_Pla = Me.DescrDetalhe_Pla
 			End If
 
-			If Me.IsColumnNull("CodCateg_Pla") Then
-				Me.SetColumnNull("CodCateg_Pla")
-			Else
+			If Not Me.IsColumnNull("CodCateg_Pla") Then
 				objPlanilhaInfo.CodCateg_Pla = Me.CodCateg_Pla
 			End If
 
-			If Me.IsColumnNull("ItemQtdeUnid_pla") Then
-				Me.SetColumnNull("ItemQtdeUnid_pla")
-			Else
+			If Not Me.IsColumnNull("ItemQtdeUnid_pla") Then
 				objPlanilhaInfo.ItemQtdeUnid_pla = Me.ItemQtdeUnid_pla
 			End If
 
-			If Me.IsColumnNull("ItemPai_pla") Then
-				Me.SetColumnNull("ItemPai_pla")
-			Else
+			If Not Me.IsColumnNull("ItemPai_pla") Then
 				objPlanilhaInfo.ItemPai_pla = Me.ItemPai_pla
 			End If
 
-			If Me.IsColumnNull("Agrupador_pla") Then
-				Me.SetColumnNull("Agrupador_pla")
-			Else
+			If Not Me.IsColumnNull("Agrupador_pla") Then
 				objPlanilhaInfo.Agrupador_pla = Me.Agrupador_pla
 			End If
 
-			If Me.IsColumnNull("Totalizador_pla") Then
-				Me.SetColumnNull("Totalizador_pla")
-			Else
+			If Not Me.IsColumnNull("Totalizador_pla") Then
 				objPlanilhaInfo.Totalizador_pla = Me.Totalizador_pla
 			End If
 
 			objPlanilhaInfo.Integrado_pla = Me.Integrado_pla
 
-			If Me.IsColumnNull("CodExternoInteg_pla") Then
-				Me.SetColumnNull("CodExternoInteg_pla")
-			Else
+			If Not Me.IsColumnNull("CodExternoInteg_pla") Then
 				objPlanilhaInfo.CodExternoInteg_pla = Me.CodExternoInteg_pla
 			End If
 
 			' Num_pla is read back here, though AddNew never writes it.
 			objPlanilhaInfo.Num_pla = Me.Num_pla
 
-			If Me.IsColumnNull("Predecessoras_pla") Then
-				Me.SetColumnNull("Predecessoras_pla")
-			Else
+			If Not Me.IsColumnNull("Predecessoras_pla") Then
 				objPlanilhaInfo.Predecessoras_pla = Me.Predecessoras_pla
 			End If
 

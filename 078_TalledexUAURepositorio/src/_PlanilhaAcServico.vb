@@ -814,21 +814,14 @@ Public MustInherit Class _PlanilhaAcServico
             objPlanilhaAcServicoInfo.Qtde_pas = Qtde_pas
             objPlanilhaAcServicoInfo.DataCad_pas = DataCad_pas
             objPlanilhaAcServicoInfo.UsrCad_pas = UsrCad_pas
-            ' For the three nullable columns, a null leaves the info field unset. SetColumnNull
-            ' here acts on this entity's row, not on the info.
-            If IsColumnNull("Sequencia_pas") Then
-                SetColumnNull("Sequencia_pas")
-            Else
+            ' For the three nullable columns, a null leaves the info field unset.
+            If Not IsColumnNull("Sequencia_pas") Then
                 objPlanilhaAcServicoInfo.Sequencia_pas = Sequencia_pas
             End If
-            If IsColumnNull("CodExternoInteg_pas") Then
-                SetColumnNull("CodExternoInteg_pas")
-            Else
+            If Not IsColumnNull("CodExternoInteg_pas") Then
                 objPlanilhaAcServicoInfo.CodExternoInteg_pas = CodExternoInteg_pas
             End If
-            If IsColumnNull("OrigemOrc_pas") Then
-                SetColumnNull("OrigemOrc_pas")
-            Else
+            If Not IsColumnNull("OrigemOrc_pas") Then
                 objPlanilhaAcServicoInfo.OrigemOrc_pas = OrigemOrc_pas
             End If
         End If

@@ -1332,9 +1332,7 @@ Public MustInherit Class _PlanilhaCInsOrca
                 objPlanilhaCInsOrcaInfo.Item_PlaCIo = Me.Item_PlaCIo
                 objPlanilhaCInsOrcaInfo.Comp_PlaCIo = Me.Comp_PlaCIo
                 objPlanilhaCInsOrcaInfo.Ins_PlaCIo = Me.Ins_PlaCIo
-                If MyBase.IsColumnNull("DMT_PlaCIo") Then
-                    MyBase.SetColumnNull("DMT_PlaCIo")
-                Else
+                If Not MyBase.IsColumnNull("DMT_PlaCIo") Then
                     objPlanilhaCInsOrcaInfo.DMT_PlaCIo = Me.DMT_PlaCIo
                 End If
 			

@@ -1506,9 +1506,7 @@ Public MustInherit Class _PlanilhaCInsOrcaGe
             objPlanilhaCInsOrcaGeInfo.Ins_PlaCIO = Me.Ins_PlaCIO
             ' When the distance is null, the info's DMT_PlaCIO is not assigned and keeps its
             ' default.
-            If Me.IsColumnNull("DMT_PlaCIO") Then
-                Me.SetColumnNull("DMT_PlaCIO")
-            Else
+            If Not Me.IsColumnNull("DMT_PlaCIO") Then
                 objPlanilhaCInsOrcaGeInfo.DMT_PlaCIO = Me.DMT_PlaCIO
             End If
             objPlanilhaCInsOrcaGeInfo.NumGe_PlaCIO = Me.NumGe_PlaCIO

@@ -291,132 +291,82 @@ Partial Public MustInherit Class _PlanilhaGe
             objPlanilhaGeInfo.Serv_pla = Me.Serv_pla
             objPlanilhaGeInfo.Item_pla = Me.Item_pla
             ' A null column leaves the matching info field unassigned.
-            If Me.IsColumnNull("Descr_pla") Then
-                Me.SetColumnNull("Descr_pla")
-            Else
+            If Not Me.IsColumnNull("Descr_pla") Then
                 objPlanilhaGeInfo.Descr_pla = Me.Descr_pla
             End If
-            If Me.IsColumnNull("Unid_pla") Then
-                Me.SetColumnNull("Unid_pla")
-            Else
+            If Not Me.IsColumnNull("Unid_pla") Then
                 objPlanilhaGeInfo.Unid_pla = Me.Unid_pla
             End If
-            If Me.IsColumnNull("ProdEq_pla") Then
-                Me.SetColumnNull("ProdEq_pla")
-            Else
+            If Not Me.IsColumnNull("ProdEq_pla") Then
                 objPlanilhaGeInfo.ProdEq_pla = Me.ProdEq_pla
             End If
-            If Me.IsColumnNull("Custo_pla") Then
-                Me.SetColumnNull("Custo_pla")
-            Else
+            If Not Me.IsColumnNull("Custo_pla") Then
                 objPlanilhaGeInfo.Custo_pla = Me.Custo_pla
             End If
-            If Me.IsColumnNull("Qdade_pla") Then
-                Me.SetColumnNull("Qdade_pla")
-            Else
+            If Not Me.IsColumnNull("Qdade_pla") Then
                 objPlanilhaGeInfo.Qdade_pla = Me.Qdade_pla
             End If
-            If Me.IsColumnNull("Dini_pla") Then
-                Me.SetColumnNull("Dini_pla")
-            Else
+            If Not Me.IsColumnNull("Dini_pla") Then
                 objPlanilhaGeInfo.Dini_pla = Me.Dini_pla
             End If
-            If Me.IsColumnNull("Dfim_pla") Then
-                Me.SetColumnNull("Dfim_pla")
-            Else
+            If Not Me.IsColumnNull("Dfim_pla") Then
                 objPlanilhaGeInfo.Dfim_pla = Me.Dfim_pla
             End If
-            If Me.IsColumnNull("BDI_pla") Then
-                Me.SetColumnNull("BDI_pla")
-            Else
+            If Not Me.IsColumnNull("BDI_pla") Then
                 objPlanilhaGeInfo.BDI_pla = Me.BDI_pla
             End If
-            If Me.IsColumnNull("CustoPorcent_pla") Then
-                Me.SetColumnNull("CustoPorcent_pla")
-            Else
+            If Not Me.IsColumnNull("CustoPorcent_pla") Then
                 objPlanilhaGeInfo.CustoPorcent_pla = Me.CustoPorcent_pla
             End If
-            If Me.IsColumnNull("CustoUnitMao_pla") Then
-                Me.SetColumnNull("CustoUnitMao_pla")
-            Else
+            If Not Me.IsColumnNull("CustoUnitMao_pla") Then
                 objPlanilhaGeInfo.CustoUnitMao_pla = Me.CustoUnitMao_pla
             End If
-            If Me.IsColumnNull("CustoUnitEquip_pla") Then
-                Me.SetColumnNull("CustoUnitEquip_pla")
-            Else
+            If Not Me.IsColumnNull("CustoUnitEquip_pla") Then
                 objPlanilhaGeInfo.CustoUnitEquip_pla = Me.CustoUnitEquip_pla
             End If
-            If Me.IsColumnNull("CustoUnitMat_pla") Then
-                Me.SetColumnNull("CustoUnitMat_pla")
-            Else
+            If Not Me.IsColumnNull("CustoUnitMat_pla") Then
                 objPlanilhaGeInfo.CustoUnitMat_pla = Me.CustoUnitMat_pla
             End If
-            If Me.IsColumnNull("CustoUnitServ_pla") Then
-                Me.SetColumnNull("CustoUnitServ_pla")
-            Else
+            If Not Me.IsColumnNull("CustoUnitServ_pla") Then
                 objPlanilhaGeInfo.CustoUnitServ_pla = Me.CustoUnitServ_pla
             End If
-            If Me.IsColumnNull("CustoUnit_pla") Then
-                Me.SetColumnNull("CustoUnit_pla")
-            Else
+            If Not Me.IsColumnNull("CustoUnit_pla") Then
                 objPlanilhaGeInfo.CustoUnit_pla = Me.CustoUnit_pla
             End If
-            If Me.IsColumnNull("CustoTot_pla") Then
-                Me.SetColumnNull("CustoTot_pla")
-            Else
+            If Not Me.IsColumnNull("CustoTot_pla") Then
                 objPlanilhaGeInfo.CustoTot_pla = Me.CustoTot_pla
             End If
-            If Me.IsColumnNull("CustoUnitTrans_pla") Then
-                Me.SetColumnNull("CustoUnitTrans_pla")
-            Else
+            If Not Me.IsColumnNull("CustoUnitTrans_pla") Then
                 objPlanilhaGeInfo.CustoUnitTrans_pla = Me.CustoUnitTrans_pla
             End If
-            If Me.IsColumnNull("CivilPes_pla") Then
-                Me.SetColumnNull("CivilPes_pla")
-            Else
+            If Not Me.IsColumnNull("CivilPes_pla") Then
                 objPlanilhaGeInfo.CivilPes_pla = Me.CivilPes_pla
             End If
-            If Me.IsColumnNull("Anexos_pla") Then
-                Me.SetColumnNull("Anexos_pla")
-            Else
+            If Not Me.IsColumnNull("Anexos_pla") Then
                 objPlanilhaGeInfo.Anexos_pla = Me.Anexos_pla
             End If
-            If Me.IsColumnNull("DescrDetalhe_pla") Then
-                Me.SetColumnNull("DescrDetalhe_pla")
-            Else
+            If Not Me.IsColumnNull("DescrDetalhe_pla") Then
                 objPlanilhaGeInfo.DescrDetalhe_pla = Me.DescrDetalhe_pla
             End If
-            If Me.IsColumnNull("CodCateg_pla") Then
-                Me.SetColumnNull("CodCateg_pla")
-            Else
+            If Not Me.IsColumnNull("CodCateg_pla") Then
                 objPlanilhaGeInfo.CodCateg_pla = Me.CodCateg_pla
             End If
-            If Me.IsColumnNull("ItemQtdeUnid_pla") Then
-                Me.SetColumnNull("ItemQtdeUnid_pla")
-            Else
+            If Not Me.IsColumnNull("ItemQtdeUnid_pla") Then
                 objPlanilhaGeInfo.ItemQtdeUnid_pla = Me.ItemQtdeUnid_pla
             End If
-            If Me.IsColumnNull("ItemPai_pla") Then
-                Me.SetColumnNull("ItemPai_pla")
-            Else
+            If Not Me.IsColumnNull("ItemPai_pla") Then
                 objPlanilhaGeInfo.ItemPai_pla = Me.ItemPai_pla
             End If
-            If Me.IsColumnNull("Agrupador_pla") Then
-                Me.SetColumnNull("Agrupador_pla")
-            Else
+            If Not Me.IsColumnNull("Agrupador_pla") Then
                 objPlanilhaGeInfo.Agrupador_pla = Me.Agrupador_pla
             End If
-            If Me.IsColumnNull("Totalizador_pla") Then
-                Me.SetColumnNull("Totalizador_pla")
-            Else
+            If Not Me.IsColumnNull("Totalizador_pla") Then
                 objPlanilhaGeInfo.Totalizador_pla = Me.Totalizador_pla
             End If
             objPlanilhaGeInfo.NumGe_pla = Me.NumGe_pla
             ' Num_pla is read here although AddNew never writes it.
             objPlanilhaGeInfo.Num_pla = Me.Num_pla
-            If Me.IsColumnNull("Predecessoras_pla") Then
-                Me.SetColumnNull("Predecessoras_pla")
-            Else
+            If Not Me.IsColumnNull("Predecessoras_pla") Then
                 objPlanilhaGeInfo.Predecessoras_pla = Me.Predecessoras_pla
             End If
         End If

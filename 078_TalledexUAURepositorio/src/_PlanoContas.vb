@@ -931,36 +931,24 @@ End Try
         If Not Me.DefaultView.Eof AndAlso Not Me.DefaultView.Bof Then
             objPlanoContasInfo.NumMsc_plc = NumMsc_plc
             objPlanoContasInfo.Conta_plc = Conta_plc
-            If IsColumnNull("ResCnt_plc") Then
-                SetColumnNull("ResCnt_plc")
-            Else
+            If Not IsColumnNull("ResCnt_plc") Then
                 objPlanoContasInfo.ResCnt_plc = ResCnt_plc
             End If
-            If IsColumnNull("Desc_plc") Then
-                SetColumnNull("Desc_plc")
-            Else
+            If Not IsColumnNull("Desc_plc") Then
                 objPlanoContasInfo.Desc_plc = Desc_plc
             End If
-            If IsColumnNull("Tipo_plc") Then
-                SetColumnNull("Tipo_plc")
-            Else
+            If Not IsColumnNull("Tipo_plc") Then
                 objPlanoContasInfo.Tipo_plc = Tipo_plc
             End If
-            If IsColumnNull("Anexos_plc") Then
-                SetColumnNull("Anexos_plc")
-            Else
+            If Not IsColumnNull("Anexos_plc") Then
                 objPlanoContasInfo.Anexos_plc = Anexos_plc
             End If
             objPlanoContasInfo.ContaReduz_plc = ContaReduz_plc
             objPlanoContasInfo.Ano_plc = Ano_plc
-            If IsColumnNull("ContaReferencial_plc") Then
-                SetColumnNull("ContaReferencial_plc")
-            Else
+            If Not IsColumnNull("ContaReferencial_plc") Then
                 objPlanoContasInfo.ContaReferencial_plc = ContaReferencial_plc
             End If
-            If IsColumnNull("NaturezaSPEDContabil_plc") Then
-                SetColumnNull("NaturezaSPEDContabil_plc")
-            Else
+            If Not IsColumnNull("NaturezaSPEDContabil_plc") Then
                 objPlanoContasInfo.NaturezaSPEDContabil_plc = NaturezaSPEDContabil_plc
             End If
         End If

@@ -1123,19 +1123,13 @@ Public MustInherit Class _PlanoContasProxAno
 			objPlanoContasProxAnoInfo.Empresa_ppa = Empresa_ppa
 			' A null Prox column is left unset on the returned info object rather than copied
 			' as a value.
-			If IsColumnNull("ProxAno_ppa") Then
-				SetColumnNull("ProxAno_ppa")
-			Else
+			If Not IsColumnNull("ProxAno_ppa") Then
 				objPlanoContasProxAnoInfo.ProxAno_ppa = ProxAno_ppa
 			End If
-			If IsColumnNull("ProxNumMsc_ppa") Then
-				SetColumnNull("ProxNumMsc_ppa")
-			Else
+			If Not IsColumnNull("ProxNumMsc_ppa") Then
 				objPlanoContasProxAnoInfo.ProxNumMsc_ppa = ProxNumMsc_ppa
 			End If
-			If IsColumnNull("ProxContaPlc_ppa") Then
-				SetColumnNull("ProxContaPlc_ppa")
-			Else
+			If Not IsColumnNull("ProxContaPlc_ppa") Then
 				objPlanoContasProxAnoInfo.ProxContaPlc_ppa = ProxContaPlc_ppa
 			End If
 		End If

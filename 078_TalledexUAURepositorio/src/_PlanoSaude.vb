@@ -1612,17 +1612,13 @@ Public MustInherit Class _PlanoSaude
             objPlanoSaudeInfo.Descricao_pls = Me.Descricao_pls
             objPlanoSaudeInfo.DataAlt_pls = Me.DataAlt_pls
             objPlanoSaudeInfo.UsrAlt_pls = Me.UsrAlt_pls
-            If Me.IsColumnNull(_PlanoSaude.ColumnNames.Anexo_pls) Then
-                Me.SetColumnNull(_PlanoSaude.ColumnNames.Anexo_pls)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaude.ColumnNames.Anexo_pls) Then
                 ' Anexo_pls and DataTermino_pls are copied only when the column is not null,
                 ' so the info keeps its own value for them otherwise.
                 objPlanoSaudeInfo.Anexo_pls = Me.Anexo_pls
             End If
             objPlanoSaudeInfo.DataInicio_pls = Me.DataInicio_pls
-            If Me.IsColumnNull(_PlanoSaude.ColumnNames.DataTermino_pls) Then
-                Me.SetColumnNull(_PlanoSaude.ColumnNames.DataTermino_pls)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaude.ColumnNames.DataTermino_pls) Then
                 objPlanoSaudeInfo.DataTermino_pls = Me.DataTermino_pls
             End If
             objPlanoSaudeInfo.CalcFerias_pls = Me.CalcFerias_pls

@@ -2406,28 +2406,20 @@ Public MustInherit Class _PlanoSaudeBeneficiarios
                PlanoSaudeBeneficiariosInfoReturn.CodPlano_psb = Me.CodPlano_psb
                ' When a nullable column is null, the matching field of the returned info is not
                ' assigned and keeps its default.
-               If IsColumnNull(ColumnNames.CodFunc_psb) Then
-                   SetColumnNull(ColumnNames.CodFunc_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.CodFunc_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.CodFunc_psb = Me.CodFunc_psb
                End If
 
-               If IsColumnNull(ColumnNames.CodDep_psb) Then
-                   SetColumnNull(ColumnNames.CodDep_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.CodDep_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.CodDep_psb = Me.CodDep_psb
                End If
 
-               If IsColumnNull(ColumnNames.Matricula_psb) Then
-                   SetColumnNull(ColumnNames.Matricula_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.Matricula_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.Matricula_psb = Me.Matricula_psb
                End If
 
                PlanoSaudeBeneficiariosInfoReturn.DataInicio_psb = Me.DataInicio_psb
-               If IsColumnNull(ColumnNames.DataTermino_psb) Then
-                   SetColumnNull(ColumnNames.DataTermino_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.DataTermino_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.DataTermino_psb = Me.DataTermino_psb
                End If
 
@@ -2435,22 +2427,16 @@ Public MustInherit Class _PlanoSaudeBeneficiarios
                PlanoSaudeBeneficiariosInfoReturn.Cod_psb = Me.Cod_psb
                PlanoSaudeBeneficiariosInfoReturn.DataAlt_psb = Me.DataAlt_psb
                PlanoSaudeBeneficiariosInfoReturn.UsrAlt_psb = Me.UsrAlt_psb
-               If IsColumnNull(ColumnNames.DtVencCarteira_psb) Then
-                   SetColumnNull(ColumnNames.DtVencCarteira_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.DtVencCarteira_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.DtVencCarteira_psb = Me.DtVencCarteira_psb
                End If
 
-               If IsColumnNull(ColumnNames.DataAdesao_psb) Then
-                   SetColumnNull(ColumnNames.DataAdesao_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.DataAdesao_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.DataAdesao_psb = Me.DataAdesao_psb
                End If
 
                PlanoSaudeBeneficiariosInfoReturn.NumCapRh_psb = Me.NumCapRh_psb
-               If IsColumnNull(ColumnNames.Anexos_psb) Then
-                   SetColumnNull(ColumnNames.Anexos_psb)
-               Else
+               If Not IsColumnNull(ColumnNames.Anexos_psb) Then
                    PlanoSaudeBeneficiariosInfoReturn.Anexos_psb = Me.Anexos_psb
                End If
 

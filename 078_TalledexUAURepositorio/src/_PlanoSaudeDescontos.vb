@@ -3115,9 +3115,7 @@ Public MustInherit Class _PlanoSaudeDescontos
             objPlanoSaudeDescontosInfo.CodPlano_psd = Me.CodPlano_psd
             ' For a NULL column the matching info property is not assigned and keeps whatever the
             ' new info object starts with.
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.CodTab_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.CodTab_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.CodTab_psd) Then
                 objPlanoSaudeDescontosInfo.CodTab_psd = Me.CodTab_psd
             End If
             objPlanoSaudeDescontosInfo.CodBen_psd = Me.CodBen_psd
@@ -3126,49 +3124,33 @@ Public MustInherit Class _PlanoSaudeDescontos
             objPlanoSaudeDescontosInfo.Tipo_psd = Me.Tipo_psd
             objPlanoSaudeDescontosInfo.UsrCad_psd = Me.UsrCad_psd
             objPlanoSaudeDescontosInfo.Data_Cad_psd = Me.Data_Cad_psd
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.Observacao_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.Observacao_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.Observacao_psd) Then
                 objPlanoSaudeDescontosInfo.Observacao_psd = Me.Observacao_psd
             End If
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.CodProvDesc_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.CodProvDesc_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.CodProvDesc_psd) Then
                 objPlanoSaudeDescontosInfo.CodProvDesc_psd = Me.CodProvDesc_psd
             End If
             objPlanoSaudeDescontosInfo.Dirf_psd = Me.Dirf_psd
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.DataAlt_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.DataAlt_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.DataAlt_psd) Then
                 objPlanoSaudeDescontosInfo.DataAlt_psd = Me.DataAlt_psd
             End If
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.UsrAlt_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.UsrAlt_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.UsrAlt_psd) Then
                 objPlanoSaudeDescontosInfo.UsrAlt_psd = Me.UsrAlt_psd
             End If
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.MesReferencia_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.MesReferencia_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.MesReferencia_psd) Then
                 objPlanoSaudeDescontosInfo.MesReferencia_psd = Me.MesReferencia_psd
             End If
             objPlanoSaudeDescontosInfo.CodEmp_psd = Me.CodEmp_psd
             objPlanoSaudeDescontosInfo.LocalCalculo_psd = Me.LocalCalculo_psd
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.NumPsf_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.NumPsf_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.NumPsf_psd) Then
                 objPlanoSaudeDescontosInfo.NumPsf_psd = Me.NumPsf_psd
             End If
             ' Numero_psd is copied out here, even though AddNew never copies it back in.
             objPlanoSaudeDescontosInfo.Numero_psd = Me.Numero_psd
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.NumCapRHRes_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.NumCapRHRes_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.NumCapRHRes_psd) Then
                 objPlanoSaudeDescontosInfo.NumCapRHRes_psd = Me.NumCapRHRes_psd
             End If
-            If Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.NumRes_psd) Then
-                Me.SetColumnNull(_PlanoSaudeDescontos.ColumnNames.NumRes_psd)
-            Else
+            If Not Me.IsColumnNull(_PlanoSaudeDescontos.ColumnNames.NumRes_psd) Then
                 objPlanoSaudeDescontosInfo.NumRes_psd = Me.NumRes_psd
             End If
         End If

@@ -835,9 +835,7 @@ Public MustInherit Class _PlanoSaudeEmpresa
             objPlanoSaudeEmpresaInfo.CodEmp_PlsEmp = Me.CodEmp_PlsEmp
             objPlanoSaudeEmpresaInfo.DataInicio_PlsEmp = Me.DataInicio_PlsEmp
             ' When the end date is null, DataTermino_PlsEmp on the info object is left unassigned.
-            If (MyBase.IsColumnNull("DataTermino_PlsEmp") = True) Then
-                MyBase.SetColumnNull("DataTermino_PlsEmp")
-            Else
+            If Not MyBase.IsColumnNull("DataTermino_PlsEmp") Then
                 objPlanoSaudeEmpresaInfo.DataTermino_PlsEmp = Me.DataTermino_PlsEmp
             End If
             objPlanoSaudeEmpresaInfo.UsrAlt_PlsEmp = Me.UsrAlt_PlsEmp

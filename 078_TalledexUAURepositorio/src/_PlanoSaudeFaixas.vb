@@ -1193,9 +1193,7 @@ Public MustInherit Class _PlanoSaudeFaixas
 	        
 	        objPlanoSaudeFaixasInfo.Num_psf = Me.Num_psf
 	        objPlanoSaudeFaixasInfo.FaixaInicio_psf = Me.FaixaInicio_psf
-            If MyBase.IsColumnNull(ColumnNames.FaixaTermino_psf) Then
-		        MyBase.SetColumnNull(ColumnNames.FaixaTermino_psf)
-	        Else
+            If Not MyBase.IsColumnNull(ColumnNames.FaixaTermino_psf) Then
 	         objPlanoSaudeFaixasInfo.FaixaTermino_psf = Me.FaixaTermino_psf
 	        End If
 	        objPlanoSaudeFaixasInfo.ValorFaixa_psf = Me.ValorFaixa_psf

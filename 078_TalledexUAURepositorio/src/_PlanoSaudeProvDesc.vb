@@ -1073,9 +1073,7 @@ Public MustInherit Class _PlanoSaudeProvDesc
 			objInfo.DataAlt_PlsPd = Me.DataAlt_PlsPd
 			objInfo.UsrAlt_PlsPd = Me.UsrAlt_PlsPd
 
-			If Me.IsColumnNull(ColumnNames.CodProvDescFer_PlsPd) Then
-				Me.SetColumnNull(ColumnNames.CodProvDescFer_PlsPd)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CodProvDescFer_PlsPd) Then
 				objInfo.CodProvDescFer_PlsPd = Me.CodProvDescFer_PlsPd
 			End If
 		End If

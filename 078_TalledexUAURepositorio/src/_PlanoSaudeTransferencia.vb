@@ -876,9 +876,7 @@ Public MustInherit Class _PlanoSaudeTransferencia
 
 			' When the end date is null, the info object's date is left unset instead of receiving
 			' a default date.
-			If Me.IsColumnNull(ColumnNames.DataTermino_pstra) Then
-				Me.SetColumnNull(ColumnNames.DataTermino_pstra)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataTermino_pstra) Then
 				objPlanoSaudeTransferenciaInfo.DataTermino_pstra =  Me.DataTermino_pstra
 			End If
 

@@ -2534,68 +2534,44 @@ Public MustInherit Class _PrdSrv
             objPrdSrvInfo.NumProd_psc = NumProd_psc
             objPrdSrvInfo.Descricao_psc = Descricao_psc
             objPrdSrvInfo.Unidade_psc = Unidade_psc
-            If MyBase.IsColumnNull("TabPer_psc") Then
-                MyBase.SetColumnNull("TabPer_psc")
-            Else
+            If Not MyBase.IsColumnNull("TabPer_psc") Then
                 objPrdSrvInfo.TabPer_psc = TabPer_psc
             End If
-            If MyBase.IsColumnNull("Status_psc") Then
-                MyBase.SetColumnNull("Status_psc")
-            Else
+            If Not MyBase.IsColumnNull("Status_psc") Then
                 objPrdSrvInfo.Status_psc = Status_psc
             End If
-            If MyBase.IsColumnNull("UsrCad_psc") Then
-                MyBase.SetColumnNull("UsrCad_psc")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_psc") Then
                 objPrdSrvInfo.UsrCad_psc = UsrCad_psc
             End If
             ' Copied with no null check, as in AddNew(PrdSrvInfo).
             objPrdSrvInfo.AtInat_psc = AtInat_psc
-            If MyBase.IsColumnNull("Obs_psc") Then
-                MyBase.SetColumnNull("Obs_psc")
-            Else
+            If Not MyBase.IsColumnNull("Obs_psc") Then
                 objPrdSrvInfo.Obs_psc = Obs_psc
             End If
-            If MyBase.IsColumnNull("Anexos_psc") Then
-                MyBase.SetColumnNull("Anexos_psc")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_psc") Then
                 objPrdSrvInfo.Anexos_psc = Anexos_psc
             End If
-            If MyBase.IsColumnNull("NCM_psc") Then
-                MyBase.SetColumnNull("NCM_psc")
-            Else
+            If Not MyBase.IsColumnNull("NCM_psc") Then
                 objPrdSrvInfo.NCM_psc = NCM_psc
             End If
-            If MyBase.IsColumnNull("TipoUnidade_psc") Then
-                MyBase.SetColumnNull("TipoUnidade_psc")
-            Else
+            If Not MyBase.IsColumnNull("TipoUnidade_psc") Then
                 objPrdSrvInfo.TipoUnidade_psc = TipoUnidade_psc
             End If
-            If MyBase.IsColumnNull("NumApi_psc") Then
-                MyBase.SetColumnNull("NumApi_psc")
-            Else
+            If Not MyBase.IsColumnNull("NumApi_psc") Then
                 objPrdSrvInfo.NumApi_psc = NumApi_psc
             End If
             ' Copied with no null check, as in AddNew(PrdSrvInfo).
             objPrdSrvInfo.Atividade_psc = Atividade_psc
-            If MyBase.IsColumnNull("CEST_psc") Then
-                MyBase.SetColumnNull("CEST_psc")
-            Else
+            If Not MyBase.IsColumnNull("CEST_psc") Then
                 objPrdSrvInfo.CEST_psc = CEST_psc
             End If
-            If MyBase.IsColumnNull("NumCsf_psc") Then
-                MyBase.SetColumnNull("NumCsf_psc")
-            Else
+            If Not MyBase.IsColumnNull("NumCsf_psc") Then
                 objPrdSrvInfo.NumCsf_psc = NumCsf_psc
             End If
-            If MyBase.IsColumnNull("NumToinf_psc") Then
-                MyBase.SetColumnNull("NumToinf_psc")
-            Else
+            If Not MyBase.IsColumnNull("NumToinf_psc") Then
                 objPrdSrvInfo.NumToinf_psc = NumToinf_psc
             End If
-            If MyBase.IsColumnNull("ContratoFinanciamento_psc") Then
-                MyBase.SetColumnNull("ContratoFinanciamento_psc")
-            Else
+            If Not MyBase.IsColumnNull("ContratoFinanciamento_psc") Then
                 objPrdSrvInfo.ContratoFinanciamento_psc = ContratoFinanciamento_psc
             End If
         End If

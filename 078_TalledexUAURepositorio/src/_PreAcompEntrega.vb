@@ -1966,17 +1966,13 @@ Public MustInherit Class _PreAcompEntrega
 			
         	 objPreAcompEntregaInfo.DataCad_pae = Me.DataCad_pae
 			
-            If Me.IsColumnNull("UsrAlt_pae") then
-            	Me.SetColumnNull("UsrAlt_pae")
-			Else
+            If Not Me.IsColumnNull("UsrAlt_pae") Then
 	
         	 objPreAcompEntregaInfo.UsrAlt_pae = Me.UsrAlt_pae
 			
             End If
 	
-            If Me.IsColumnNull("DataAlt_pae") then
-            	Me.SetColumnNull("DataAlt_pae")
-			Else
+            If Not Me.IsColumnNull("DataAlt_pae") Then
 	
         	 objPreAcompEntregaInfo.DataAlt_pae = Me.DataAlt_pae
 			

@@ -2934,14 +2934,10 @@ Public Function GetInfoData() as PrecoMetaInfo
 			objPrecoMetaInfo.Num_PrecoMeta = Me.Num_PrecoMeta
 			objPrecoMetaInfo.Unid_PrecoMeta = Me.Unid_PrecoMeta
 			' Column names are string literals here and must match ColumnNames.
-			If MyBase.IsColumnNull("CodNacao_PrecoMeta") Then 
-				MyBase.SetColumnNull("CodNacao_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("CodNacao_PrecoMeta") Then
 				objPrecoMetaInfo.CodNacao_PrecoMeta = Me.CodNacao_PrecoMeta
 			End If
-			If MyBase.IsColumnNull("DescUf_PrecoMeta") Then 
-				MyBase.SetColumnNull("DescUf_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("DescUf_PrecoMeta") Then
 				objPrecoMetaInfo.DescUf_PrecoMeta = Me.DescUf_PrecoMeta
 			End If
 			objPrecoMetaInfo.DataInicio_PrecoMeta = Me.DataInicio_PrecoMeta
@@ -2949,9 +2945,7 @@ Public Function GetInfoData() as PrecoMetaInfo
 			objPrecoMetaInfo.Tipo_PrecoMeta = Me.Tipo_PrecoMeta
 			objPrecoMetaInfo.TipoItemProc_PrecoMeta = Me.TipoItemProc_PrecoMeta
 			objPrecoMetaInfo.Insumo_PrecoMeta = Me.Insumo_PrecoMeta
-			If MyBase.IsColumnNull("CodPes_PrecoMeta") Then 
-				MyBase.SetColumnNull("CodPes_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("CodPes_PrecoMeta") Then
 				objPrecoMetaInfo.CodPes_PrecoMeta = Me.CodPes_PrecoMeta
 			End If
 			objPrecoMetaInfo.PrecoMeta_PrecoMeta = Me.PrecoMeta_PrecoMeta
@@ -2959,25 +2953,17 @@ Public Function GetInfoData() as PrecoMetaInfo
 			objPrecoMetaInfo.DataAlt_PrecoMeta = Me.DataAlt_PrecoMeta
 			objPrecoMetaInfo.TornarAutomatico_PrecoMeta = Me.TornarAutomatico_PrecoMeta
 			objPrecoMetaInfo.TipoPM_PrecoMeta = Me.TipoPM_PrecoMeta
-			If MyBase.IsColumnNull("Obra_PrecoMeta") Then 
-				MyBase.SetColumnNull("Obra_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("Obra_PrecoMeta") Then
 				objPrecoMetaInfo.Obra_PrecoMeta = Me.Obra_PrecoMeta
 			End If
-			If MyBase.IsColumnNull("Empresa_PrecoMeta") Then 
-				MyBase.SetColumnNull("Empresa_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("Empresa_PrecoMeta") Then
 				objPrecoMetaInfo.Empresa_PrecoMeta = Me.Empresa_PrecoMeta
 			End If
 			objPrecoMetaInfo.PrecoMetaFOB_PrecoMeta = Me.PrecoMetaFOB_PrecoMeta
-			If MyBase.IsColumnNull("Origem_PrecoMeta") Then 
-				MyBase.SetColumnNull("Origem_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("Origem_PrecoMeta") Then
 				objPrecoMetaInfo.Origem_PrecoMeta = Me.Origem_PrecoMeta
 			End If
-			If MyBase.IsColumnNull("DescrOrigem_PrecoMeta") Then 
-				MyBase.SetColumnNull("DescrOrigem_PrecoMeta")
-			Else
+			If Not MyBase.IsColumnNull("DescrOrigem_PrecoMeta") Then
 				objPrecoMetaInfo.DescrOrigem_PrecoMeta = Me.DescrOrigem_PrecoMeta
 			End If
 

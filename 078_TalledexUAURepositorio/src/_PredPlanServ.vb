@@ -1347,16 +1347,12 @@ Public MustInherit Class _PredPlanServ
             objPredPlanServInfo.IdPred_pps = IdPred_pps
             ' A null Tipo_pps is not copied, so that member of the returned object keeps whatever
             ' it held after construction.
-            If MyBase.IsColumnNull(ColumnNames.Tipo_pps) Then
-                MyBase.SetColumnNull(ColumnNames.Tipo_pps)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Tipo_pps) Then
                 objPredPlanServInfo.Tipo_pps = Tipo_pps
             End If
             ' A null Latencia_pps is not copied, so that member of the returned object keeps
             ' whatever it held after construction.
-            If MyBase.IsColumnNull(ColumnNames.Latencia_pps) Then
-                MyBase.SetColumnNull(ColumnNames.Latencia_pps)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Latencia_pps) Then
                 objPredPlanServInfo.Latencia_pps = Latencia_pps
             End If
 

@@ -1373,15 +1373,11 @@ Public MustInherit Class _PredPlanServOrcaGe
             
             ' For a null Tipo_opps or Latencia_opps, the info object's field is not assigned,
             ' so its null state comes from how PredPlanServOrcaGeInfo is constructed.
-            If Me.IsColumnNull("Tipo_opps") Then
-                Me.SetColumnNull("Tipo_opps")
-            Else
+            If Not Me.IsColumnNull("Tipo_opps") Then
                 objPredPlanServOrcaGeInfo.Tipo_opps = Me.Tipo_opps
             End If
             
-            If Me.IsColumnNull("Latencia_opps") Then
-                Me.SetColumnNull("Latencia_opps")
-            Else
+            If Not Me.IsColumnNull("Latencia_opps") Then
                 objPredPlanServOrcaGeInfo.Latencia_opps = Me.Latencia_opps
             End If
             

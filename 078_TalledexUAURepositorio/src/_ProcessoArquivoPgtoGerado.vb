@@ -2529,39 +2529,27 @@ Public MustInherit Class _ProcessoArquivoPgtoGerado
 			objProcessoArquivoPgtoGeradoInfo.NossoNumero_papg = Me.NossoNumero_papg 
 			' For nullable columns, the info field is left at its default when the column is null.
 			' Callers must test the column for null rather than rely on the value.
-			If Me.IsColumnNull("BancoFornecedor_papg") Then
-				Me.SetColumnNull("BancoFornecedor_papg")
-			Else
+			If Not Me.IsColumnNull("BancoFornecedor_papg") Then
 			objProcessoArquivoPgtoGeradoInfo.BancoFornecedor_papg = Me.BancoFornecedor_papg 
 			End If
-			If Me.IsColumnNull("AgenciaFornecedor_papg") Then
-				Me.SetColumnNull("AgenciaFornecedor_papg")
-			Else
+			If Not Me.IsColumnNull("AgenciaFornecedor_papg") Then
 			objProcessoArquivoPgtoGeradoInfo.AgenciaFornecedor_papg = Me.AgenciaFornecedor_papg 
 			End If
-			If Me.IsColumnNull("ContaFornecedor_papg") Then
-				Me.SetColumnNull("ContaFornecedor_papg")
-			Else
+			If Not Me.IsColumnNull("ContaFornecedor_papg") Then
 			objProcessoArquivoPgtoGeradoInfo.ContaFornecedor_papg = Me.ContaFornecedor_papg 
 			End If
 			objProcessoArquivoPgtoGeradoInfo.NumeroBancoPgto_papg = Me.NumeroBancoPgto_papg 
 			objProcessoArquivoPgtoGeradoInfo.ContaCorrentePgto_papg = Me.ContaCorrentePgto_papg 
 			objProcessoArquivoPgtoGeradoInfo.ConvenioPgto_papg = Me.ConvenioPgto_papg 
-			If Me.IsColumnNull("NomeArquivoBaixa_papg") Then
-				Me.SetColumnNull("NomeArquivoBaixa_papg")
-			Else
+			If Not Me.IsColumnNull("NomeArquivoBaixa_papg") Then
 			objProcessoArquivoPgtoGeradoInfo.NomeArquivoBaixa_papg = Me.NomeArquivoBaixa_papg 
 			End If
-			If Me.IsColumnNull("OcorrenciaPagamento_papg") Then
-				Me.SetColumnNull("OcorrenciaPagamento_papg")
-			Else
+			If Not Me.IsColumnNull("OcorrenciaPagamento_papg") Then
 			objProcessoArquivoPgtoGeradoInfo.OcorrenciaPagamento_papg = Me.OcorrenciaPagamento_papg 
 			End If
 			objProcessoArquivoPgtoGeradoInfo.UsrCad_papg = Me.UsrCad_papg 
 			objProcessoArquivoPgtoGeradoInfo.DataCad_papg = Me.DataCad_papg 
-			If Me.IsColumnNull("Num_pespix") Then
-				Me.SetColumnNull("Num_pespix")
-			Else
+			If Not Me.IsColumnNull("Num_pespix") Then
 			objProcessoArquivoPgtoGeradoInfo.Num_pespix = Me.Num_pespix 
 			End If
 		End If

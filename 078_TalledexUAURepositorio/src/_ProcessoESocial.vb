@@ -2915,63 +2915,41 @@ Public MustInherit Class _ProcessoESocial
             infoData.NumProc_proce = NumProc_proce
             ' For a NULL column the info member is not assigned, so it keeps whatever default
             ' ProcessoESocialInfo gives it.
-            If IsColumnNull(ColumnNames.Descricao_proce) Then
-                MyBase.SetColumnNull(ColumnNames.Descricao_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.Descricao_proce) Then
                 infoData.Descricao_proce = Descricao_proce
             End If
-            If IsColumnNull(ColumnNames.Obs_proce) Then
-                MyBase.SetColumnNull(ColumnNames.Obs_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.Obs_proce) Then
                 infoData.Obs_proce = Obs_proce
             End If
             infoData.DataIniValidade_proce = DataIniValidade_proce
-            If IsColumnNull(ColumnNames.DataFimValidade_proce) Then
-                MyBase.SetColumnNull(ColumnNames.DataFimValidade_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.DataFimValidade_proce) Then
                 infoData.DataFimValidade_proce = DataFimValidade_proce
             End If
-            If IsColumnNull(ColumnNames.NacaoVara_proce) Then
-                MyBase.SetColumnNull(ColumnNames.NacaoVara_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.NacaoVara_proce) Then
                 infoData.NacaoVara_proce = NacaoVara_proce
             End If
-            If IsColumnNull(ColumnNames.UfVara_proce) Then
-                MyBase.SetColumnNull(ColumnNames.UfVara_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.UfVara_proce) Then
                 infoData.UfVara_proce = UfVara_proce
             End If
-            If IsColumnNull(ColumnNames.NumCidVara_proce) Then
-                MyBase.SetColumnNull(ColumnNames.NumCidVara_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.NumCidVara_proce) Then
                 infoData.NumCidVara_proce = NumCidVara_proce
             End If
-            If IsColumnNull(ColumnNames.IdVara_proce) Then
-                MyBase.SetColumnNull(ColumnNames.IdVara_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.IdVara_proce) Then
                 infoData.IdVara_proce = IdVara_proce
             End If
-            If IsColumnNull(ColumnNames.IndAutoria_proce) Then
-                MyBase.SetColumnNull(ColumnNames.IndAutoria_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.IndAutoria_proce) Then
                 infoData.IndAutoria_proce = IndAutoria_proce
             End If
             infoData.AtInat_proce = AtInat_proce
             infoData.DataAlt_proce = DataAlt_proce
             infoData.UsrAlt_proce = UsrAlt_proce
-            If IsColumnNull(ColumnNames.Anexos_proce) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.Anexos_proce) Then
                 infoData.Anexos_proce = Anexos_proce
             End If
-            If IsColumnNull(ColumnNames.IndMateriaProc_proce) Then
-                MyBase.SetColumnNull(ColumnNames.IndMateriaProc_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.IndMateriaProc_proce) Then
                 infoData.IndMateriaProc_proce = IndMateriaProc_proce
             End If
-            If IsColumnNull(ColumnNames.CodEmp_proce) Then
-                MyBase.SetColumnNull(ColumnNames.CodEmp_proce)
-            Else
+            If Not IsColumnNull(ColumnNames.CodEmp_proce) Then
                 infoData.CodEmp_proce = CodEmp_proce
             End If
         End If

@@ -1399,21 +1399,15 @@ Public MustInherit Class _ProcessoSuspensao
             objProcessoSuspensaoInfo.Numero_susp = Me.Numero_susp
 
             ' When the column is null, the info property is left unassigned.
-            If Me.IsColumnNull("IndSuspensao_susp") Then
-                Me.SetColumnNull("IndSuspensao_susp")
-            Else
+            If Not Me.IsColumnNull("IndSuspensao_susp") Then
                 objProcessoSuspensaoInfo.IndSuspensao_susp = Me.IndSuspensao_susp
             End If
 
-            If Me.IsColumnNull("DataDecisao_susp") Then
-                Me.SetColumnNull("DataDecisao_susp")
-            Else
+            If Not Me.IsColumnNull("DataDecisao_susp") Then
                 objProcessoSuspensaoInfo.DataDecisao_susp = Me.DataDecisao_susp
             End If
 
-            If Me.IsColumnNull("IndDeposito_susp") Then
-                Me.SetColumnNull("IndDeposito_susp")
-            Else
+            If Not Me.IsColumnNull("IndDeposito_susp") Then
                 objProcessoSuspensaoInfo.IndDeposito_susp = Me.IndDeposito_susp
             End If
 

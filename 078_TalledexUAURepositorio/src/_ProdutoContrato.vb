@@ -1849,22 +1849,15 @@ Public MustInherit Class _ProdutoContrato
             objProdutoContratoInfo.VlrUnit_prdc = Me.VlrUnit_prdc
 
             ' When Obs_prdc is null, the Info field is left unassigned and keeps the value a
-            ' new ProdutoContratoInfo starts with. The SetColumnNull call acts on this
-            ' entity's own column, which is already null. NumPlano_prdc and NumRateio_prdc
-            ' below follow the same pattern.
-            If IsColumnNull("Obs_prdc") Then
-                SetColumnNull("Obs_prdc")
-            Else
+            ' new ProdutoContratoInfo starts with. NumPlano_prdc and NumRateio_prdc below
+            ' follow the same pattern.
+            If Not IsColumnNull("Obs_prdc") Then
                 objProdutoContratoInfo.Obs_prdc = Me.Obs_prdc
             End If
-            If IsColumnNull("NumPlano_prdc") Then
-                SetColumnNull("NumPlano_prdc")
-            Else
+            If Not IsColumnNull("NumPlano_prdc") Then
                 objProdutoContratoInfo.NumPlano_prdc = Me.NumPlano_prdc
             End If
-            If IsColumnNull("NumRateio_prdc") Then
-                SetColumnNull("NumRateio_prdc")
-            Else
+            If Not IsColumnNull("NumRateio_prdc") Then
                 objProdutoContratoInfo.NumRateio_prdc = Me.NumRateio_prdc
             End If
             objProdutoContratoInfo.ContratoPPL_prdc = Me.ContratoPPL_prdc

@@ -611,17 +611,13 @@ Public MustInherit Class _Profissao
                      .DataCad_pro = Me.DataCad_pro
             
                 ' A null UsrAlt_pro is not copied, so the result keeps that field's initial state.
-                If Me.IsColumnNull("UsrAlt_pro") Then
-                    Me.SetColumnNull(ColumnNames.UsrAlt_pro)
-                Else
+                If Not Me.IsColumnNull("UsrAlt_pro") Then
                      .UsrAlt_pro = Me.UsrAlt_pro
                 End If
             
                 ' A null DataAlt_pro is not copied, so the result keeps that field's initial
                 ' state.
-                If Me.IsColumnNull("DataAlt_pro") Then
-                    Me.SetColumnNull(ColumnNames.DataAlt_pro)
-                Else
+                If Not Me.IsColumnNull("DataAlt_pro") Then
                      .DataAlt_pro = Me.DataAlt_pro
                 End If
             

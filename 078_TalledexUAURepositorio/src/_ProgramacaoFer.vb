@@ -1917,31 +1917,21 @@ Public MustInherit Class _ProgramacaoFer
 			objProgramacaoFerInfo.QtdeDias_PrgF = Me.QtdeDias_PrgF
 			' When a nullable column is null, the matching property of the returned object is left
 			' unassigned.
-			If Me.IsColumnNull(ColumnNames.DataCad_PrgF) Then
-				Me.SetColumnNull(ColumnNames.DataCad_PrgF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataCad_PrgF) Then
 				objProgramacaoFerInfo.DataCad_PrgF = Me.DataCad_PrgF
 			End If
-			If Me.IsColumnNull(ColumnNames.UsrCad_PrgF) Then
-				Me.SetColumnNull(ColumnNames.UsrCad_PrgF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrCad_PrgF) Then
 				objProgramacaoFerInfo.UsrCad_PrgF = Me.UsrCad_PrgF
 			End If
 			objProgramacaoFerInfo.DataInicio_PrgF = Me.DataInicio_PrgF
 			objProgramacaoFerInfo.DataFim_PrgF = Me.DataFim_PrgF
-			If Me.IsColumnNull(ColumnNames.NumFer_PrgF) Then
-				Me.SetColumnNull(ColumnNames.NumFer_PrgF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumFer_PrgF) Then
 				objProgramacaoFerInfo.NumFer_PrgF = Me.NumFer_PrgF
 			End If
-			If Me.IsColumnNull(ColumnNames.DataAlt_PrgF) Then
-				Me.SetColumnNull(ColumnNames.DataAlt_PrgF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_PrgF) Then
 				objProgramacaoFerInfo.DataAlt_PrgF = Me.DataAlt_PrgF
 			End If
-			If Me.IsColumnNull(ColumnNames.UsrAlt_PrgF) Then
-				Me.SetColumnNull(ColumnNames.UsrAlt_PrgF)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAlt_PrgF) Then
 				objProgramacaoFerInfo.UsrAlt_PrgF = Me.UsrAlt_PrgF
 			End If
         End If

@@ -1319,15 +1319,11 @@ Public MustInherit Class _Programas
 			objProgramasInfo.Cod_prg = Me.Cod_prg
 			objProgramasInfo.Tit_prg = Me.Tit_prg
 			' A NULL Seq_prg or Anexos_prg leaves the matching info property unset.
-			If Me.IsColumnNull("Seq_prg") Then
-				Me.SetColumnNull("Seq_prg")
-			Else
+			If Not Me.IsColumnNull("Seq_prg") Then
 				objProgramasInfo.Seq_prg = Me.Seq_prg
 			End If
 			objProgramasInfo.Status_prg = Me.Status_prg
-			If Me.IsColumnNull("Anexos_prg") Then
-				Me.SetColumnNull("Anexos_prg")
-			Else
+			If Not Me.IsColumnNull("Anexos_prg") Then
 				objProgramasInfo.Anexos_prg = Me.Anexos_prg
 			End If
 			objProgramasInfo.Obs_prg = Me.Obs_prg

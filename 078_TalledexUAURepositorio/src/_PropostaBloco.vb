@@ -1369,9 +1369,7 @@ Public MustInherit Class _PropostaBloco
 			objInfo.NumFim_prp = Me.NumFim_prp
 			objInfo.UsrCad_prp = Me.UsrCad_prp
 			objInfo.DataCad_prp = Me.DataCad_prp
-			If MyBase.IsColumnNull(ColumnNames.Vendedor_prp) Then
-				MyBase.SetColumnNull(ColumnNames.Vendedor_prp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Vendedor_prp) Then
 				objInfo.Vendedor_prp = Me.Vendedor_prp
 			End If
 		End If

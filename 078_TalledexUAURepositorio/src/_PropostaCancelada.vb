@@ -386,9 +386,7 @@ Public MustInherit Class _PropostaCancelada
          objPropostaCanceladaInfo.NumProposta_ppd = NumProposta_ppd
          objPropostaCanceladaInfo.UsrCad_ppd = UsrCad_ppd
          objPropostaCanceladaInfo.DataCad_ppd = DataCad_ppd
-         If IsColumnNull(ColumnNames.Obs_ppd) Then
-            SetColumnNull(ColumnNames.Obs_ppd)
-         Else
+         If Not IsColumnNull(ColumnNames.Obs_ppd) Then
             objPropostaCanceladaInfo.Obs_ppd = Obs_ppd
          End If
       End If

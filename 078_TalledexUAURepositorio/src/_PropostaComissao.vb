@@ -1969,34 +1969,24 @@ Public MustInherit Class _PropostaComissao
             ' A NULL column leaves its info field unset, so the caller sees the info object's
             ' default for that field and not a value from the row. The same applies to the four
             ' nullable columns below.
-            If Me.IsColumnNull("CodCad_pcs") Then
-                Me.SetColumnNull("CodCad_pcs")
-            Else
+            If Not Me.IsColumnNull("CodCad_pcs") Then
                 objInfo.CodCad_pcs = CodCad_pcs
             End If
             objInfo.ParteHierarquia_pcs = ParteHierarquia_pcs
             objInfo.GerarComissao_pcs = GerarComissao_pcs
             objInfo.RegraLiberacao_pcs = RegraLiberacao_pcs
             objInfo.PodeAlterar_pcs = PodeAlterar_pcs
-            If Me.IsColumnNull("UsrAcrescimo_pcs") Then
-                Me.SetColumnNull("UsrAcrescimo_pcs")
-            Else
+            If Not Me.IsColumnNull("UsrAcrescimo_pcs") Then
                 objInfo.UsrAcrescimo_pcs = UsrAcrescimo_pcs
             End If
-            If Me.IsColumnNull("DataAcrescimo_pcs") Then
-                Me.SetColumnNull("DataAcrescimo_pcs")
-            Else
+            If Not Me.IsColumnNull("DataAcrescimo_pcs") Then
                 objInfo.DataAcrescimo_pcs = DataAcrescimo_pcs
             End If
             objInfo.ValDesconto_pcs = ValDesconto_pcs
-            If Me.IsColumnNull("UsrDesconto_pcs") Then
-                Me.SetColumnNull("UsrDesconto_pcs")
-            Else
+            If Not Me.IsColumnNull("UsrDesconto_pcs") Then
                 objInfo.UsrDesconto_pcs = UsrDesconto_pcs
             End If
-            If Me.IsColumnNull("DataDesconto_pcs") Then
-                Me.SetColumnNull("DataDesconto_pcs")
-            Else
+            If Not Me.IsColumnNull("DataDesconto_pcs") Then
                 objInfo.DataDesconto_pcs = DataDesconto_pcs
             End If
             objInfo.ValAcrescimo_pcs = ValAcrescimo_pcs

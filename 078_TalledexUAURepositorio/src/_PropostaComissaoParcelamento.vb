@@ -803,21 +803,15 @@ Public MustInherit Class _PropostaComissaoParcelamento
 
             ' A null column leaves the info field at its default instead of reading the typed
             ' property.
-            If Me.IsColumnNull("NumParcelaProposta_pcp") Then
-                Me.SetColumnNull("NumParcelaProposta_pcp")
-            Else
+            If Not Me.IsColumnNull("NumParcelaProposta_pcp") Then
                 objInfo.NumParcelaProposta_pcp = Me.NumParcelaProposta_pcp
             End If
 
-            If Me.IsColumnNull("TipoPar_pcp") Then
-                Me.SetColumnNull("TipoPar_pcp")
-            Else
+            If Not Me.IsColumnNull("TipoPar_pcp") Then
                 objInfo.TipoPar_pcp = Me.TipoPar_pcp
             End If
 
-            If Me.IsColumnNull("CodigoStatusEscritura_pcp") Then
-                Me.SetColumnNull("CodigoStatusEscritura_pcp")
-            Else
+            If Not Me.IsColumnNull("CodigoStatusEscritura_pcp") Then
                 objInfo.CodigoStatusEscritura_pcp = Me.CodigoStatusEscritura_pcp
             End If
 

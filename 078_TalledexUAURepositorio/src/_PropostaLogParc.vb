@@ -1323,14 +1323,10 @@ Public MustInherit Class _PropostaLogParc
 		objPropostaLogParcInfo.TipoValor_plp = Me.TipoValor_plp
 		' When DataSegJuros_plp or PorcSegJuros_plp is NULL in the row, the matching field of
 		' the returned object is not assigned and keeps its default.
-		If Me.IsColumnNull("DataSegJuros_plp") Then
-			Me.SetColumnNull("DataSegJuros_plp")
-		Else
+		If Not Me.IsColumnNull("DataSegJuros_plp") Then
                objPropostaLogParcInfo.DataSegJuros_plp = Me.DataSegJuros_plp
 		End If
-		If Me.IsColumnNull("PorcSegJuros_plp") Then
-			Me.SetColumnNull("PorcSegJuros_plp")
-		Else
+		If Not Me.IsColumnNull("PorcSegJuros_plp") Then
                objPropostaLogParcInfo.PorcSegJuros_plp = Me.PorcSegJuros_plp
 		End If
 		objPropostaLogParcInfo.CarenciaAtraso_plp = Me.CarenciaAtraso_plp

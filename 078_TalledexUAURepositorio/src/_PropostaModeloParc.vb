@@ -1067,14 +1067,10 @@ Public MustInherit Class _PropostaModeloParc
 			objPropostaModeloParcInfo.IdxReaj_pmp = Me.IdxReaj_pmp
 			objPropostaModeloParcInfo.TipoValor_pmp = Me.TipoValor_pmp
 			' A null column leaves the matching Info field unassigned instead of copying a value.
-			If MyBase.IsColumnNull("DataSegJuros_pmp") Then
-				MyBase.SetColumnNull("DataSegJuros_pmp")
-			Else
+			If Not MyBase.IsColumnNull("DataSegJuros_pmp") Then
 				objPropostaModeloParcInfo.DataSegJuros_pmp = Me.DataSegJuros_pmp
 			End If
-			If MyBase.IsColumnNull("PorcSegJuros_pmp") Then
-				MyBase.SetColumnNull("PorcSegJuros_pmp")
-			Else
+			If Not MyBase.IsColumnNull("PorcSegJuros_pmp") Then
 				objPropostaModeloParcInfo.PorcSegJuros_pmp = Me.PorcSegJuros_pmp
 			End If
 			objPropostaModeloParcInfo.CarenciaAtraso_pmp = Me.CarenciaAtraso_pmp

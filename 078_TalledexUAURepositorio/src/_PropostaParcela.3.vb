@@ -199,19 +199,13 @@ Partial Public MustInherit Class _PropostaParcela
             ' For a null column the info field is left unassigned and keeps its default value.
             ' These column names are string literals here, so they must change together with
             ' PropostaParcelaColumnNames if a column is renamed.
-            If IsColumnNull("DataIniPeriodoAluguel_ppar") Then
-                SetColumnNull("DataIniPeriodoAluguel_ppar")
-            Else
+            If Not IsColumnNull("DataIniPeriodoAluguel_ppar") Then
                 myPropostaParcelaInfo.DataIniPeriodoAluguel_ppar = DataIniPeriodoAluguel_ppar
             End If
-            If IsColumnNull("DataSegJuros_ppar") Then
-                SetColumnNull("DataSegJuros_ppar")
-            Else
+            If Not IsColumnNull("DataSegJuros_ppar") Then
                 myPropostaParcelaInfo.DataSegJuros_ppar = DataSegJuros_ppar
             End If
-            If IsColumnNull("PorcSegJuros_ppar") Then
-                SetColumnNull("PorcSegJuros_ppar")
-            Else
+            If Not IsColumnNull("PorcSegJuros_ppar") Then
                 myPropostaParcelaInfo.PorcSegJuros_ppar = PorcSegJuros_ppar
             End If
             myPropostaParcelaInfo.CarenciaAtraso_ppar = CarenciaAtraso_ppar
@@ -219,9 +213,7 @@ Partial Public MustInherit Class _PropostaParcela
             myPropostaParcelaInfo.CobrarJurosProRata_ppar = CobrarJurosProRata_ppar
             myPropostaParcelaInfo.CobrarJurosProRataPrimeiroMes_ppar = CobrarJurosProRataPrimeiroMes_ppar
             myPropostaParcelaInfo.CobrarTaxaAdm_ppar = CobrarTaxaAdm_ppar
-            If IsColumnNull("NumMdrPreferencial_ppar") Then
-                SetColumnNull("NumMdrPreferencial_ppar")
-            Else
+            If Not IsColumnNull("NumMdrPreferencial_ppar") Then
                 myPropostaParcelaInfo.NumMdrPreferencial_ppar = NumMdrPreferencial_ppar
             End If
         End If

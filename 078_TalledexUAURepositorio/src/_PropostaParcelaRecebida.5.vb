@@ -317,115 +317,71 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
             ' When the column is null, the info field is not assigned and keeps the default of a
             ' new object. The field value alone then cannot tell a null column from a stored
             ' default. Every nullable column below follows this pattern.
-            If IsColumnNull("NumReceb_ppr") Then
-                SetColumnNull("NumReceb_ppr")
-            Else
+            If Not IsColumnNull("NumReceb_ppr") Then
                 objPropostaParcelaRecebidaInfo.NumReceb_ppr = NumReceb_ppr
             End If
-            If IsColumnNull("Data_ppr") Then
-                SetColumnNull("Data_ppr")
-            Else
+            If Not IsColumnNull("Data_ppr") Then
                 objPropostaParcelaRecebidaInfo.Data_ppr = Data_ppr
             End If
-            If IsColumnNull("PorcentVl_ppr") Then
-                SetColumnNull("PorcentVl_ppr")
-            Else
+            If Not IsColumnNull("PorcentVl_ppr") Then
                 objPropostaParcelaRecebidaInfo.PorcentVl_ppr = PorcentVl_ppr
             End If
-            If IsColumnNull("Valor_ppr") Then
-                SetColumnNull("Valor_ppr")
-            Else
+            If Not IsColumnNull("Valor_ppr") Then
                 objPropostaParcelaRecebidaInfo.Valor_ppr = Valor_ppr
             End If
-            If IsColumnNull("ValorConf_ppr") Then
-                SetColumnNull("ValorConf_ppr")
-            Else
+            If Not IsColumnNull("ValorConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.ValorConf_ppr = ValorConf_ppr
             End If
-            If IsColumnNull("VlCorrecao_ppr") Then
-                SetColumnNull("VlCorrecao_ppr")
-            Else
+            If Not IsColumnNull("VlCorrecao_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlCorrecao_ppr = VlCorrecao_ppr
             End If
-            If IsColumnNull("VlCorrecaoConf_ppr") Then
-                SetColumnNull("VlCorrecaoConf_ppr")
-            Else
+            If Not IsColumnNull("VlCorrecaoConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlCorrecaoConf_ppr = VlCorrecaoConf_ppr
             End If
-            If IsColumnNull("VlMulta_ppr") Then
-                SetColumnNull("VlMulta_ppr")
-            Else
+            If Not IsColumnNull("VlMulta_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlMulta_ppr = VlMulta_ppr
             End If
-            If IsColumnNull("VlMultaConf_ppr") Then
-                SetColumnNull("VlMultaConf_ppr")
-            Else
+            If Not IsColumnNull("VlMultaConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlMultaConf_ppr = VlMultaConf_ppr
             End If
-            If IsColumnNull("VlJurosParc_ppr") Then
-                SetColumnNull("VlJurosParc_ppr")
-            Else
+            If Not IsColumnNull("VlJurosParc_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlJurosParc_ppr = VlJurosParc_ppr
             End If
-            If IsColumnNull("VlJurosParcConf_ppr") Then
-                SetColumnNull("VlJurosParcConf_ppr")
-            Else
+            If Not IsColumnNull("VlJurosParcConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlJurosParcConf_ppr = VlJurosParcConf_ppr
             End If
-            If IsColumnNull("VlJuros_ppr") Then
-                SetColumnNull("VlJuros_ppr")
-            Else
+            If Not IsColumnNull("VlJuros_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlJuros_ppr = VlJuros_ppr
             End If
-            If IsColumnNull("VlJurosConf_ppr") Then
-                SetColumnNull("VlJurosConf_ppr")
-            Else
+            If Not IsColumnNull("VlJurosConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlJurosConf_ppr = VlJurosConf_ppr
             End If
-            If IsColumnNull("VlDesconto_ppr") Then
-                SetColumnNull("VlDesconto_ppr")
-            Else
+            If Not IsColumnNull("VlDesconto_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlDesconto_ppr = VlDesconto_ppr
             End If
-            If IsColumnNull("VlDescontoConf_ppr") Then
-                SetColumnNull("VlDescontoConf_ppr")
-            Else
+            If Not IsColumnNull("VlDescontoConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlDescontoConf_ppr = VlDescontoConf_ppr
             End If
-            If IsColumnNull("VlAcresConf_ppr") Then
-                SetColumnNull("VlAcresConf_ppr")
-            Else
+            If Not IsColumnNull("VlAcresConf_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlAcresConf_ppr = VlAcresConf_ppr
             End If
-            If IsColumnNull("VlAcres_ppr") Then
-                SetColumnNull("VlAcres_ppr")
-            Else
+            If Not IsColumnNull("VlAcres_ppr") Then
                 objPropostaParcelaRecebidaInfo.VlAcres_ppr = VlAcres_ppr
             End If
-            If IsColumnNull("Status_ppr") Then
-                SetColumnNull("Status_ppr")
-            Else
+            If Not IsColumnNull("Status_ppr") Then
                 objPropostaParcelaRecebidaInfo.Status_ppr = Status_ppr
             End If
-            If IsColumnNull("UserDesc_ppr") Then
-                SetColumnNull("UserDesc_ppr")
-            Else
+            If Not IsColumnNull("UserDesc_ppr") Then
                 objPropostaParcelaRecebidaInfo.UserDesc_ppr = UserDesc_ppr
             End If
             objPropostaParcelaRecebidaInfo.EParte_ppr = EParte_ppr
-            If IsColumnNull("Cap_ppr") Then
-                SetColumnNull("Cap_ppr")
-            Else
+            If Not IsColumnNull("Cap_ppr") Then
                 objPropostaParcelaRecebidaInfo.Cap_ppr = Cap_ppr
             End If
-            If IsColumnNull("ValorResiduo_ppr") Then
-                SetColumnNull("ValorResiduo_ppr")
-            Else
+            If Not IsColumnNull("ValorResiduo_ppr") Then
                 objPropostaParcelaRecebidaInfo.ValorResiduo_ppr = ValorResiduo_ppr
             End If
-            If IsColumnNull("DtCalReaj_ppr") Then
-                SetColumnNull("DtCalReaj_ppr")
-            Else
+            If Not IsColumnNull("DtCalReaj_ppr") Then
                 objPropostaParcelaRecebidaInfo.DtCalReaj_ppr = DtCalReaj_ppr
             End If
             objPropostaParcelaRecebidaInfo.VlrDescAdiant_ppr = VlrDescAdiant_ppr
@@ -438,9 +394,7 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
             objPropostaParcelaRecebidaInfo.CapJurosAtr_ppr = CapJurosAtr_ppr
             objPropostaParcelaRecebidaInfo.CapAcrescimo_ppr = CapAcrescimo_ppr
             objPropostaParcelaRecebidaInfo.CapDesconto_ppr = CapDesconto_ppr
-            If IsColumnNull("Anexos_ppr") Then
-                SetColumnNull("Anexos_ppr")
-            Else
+            If Not IsColumnNull("Anexos_ppr") Then
                 objPropostaParcelaRecebidaInfo.Anexos_ppr = Anexos_ppr
             End If
             objPropostaParcelaRecebidaInfo.CapDescontoAntec_ppr = CapDescontoAntec_ppr
@@ -448,9 +402,7 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
             objPropostaParcelaRecebidaInfo.VlJurosParcEmbConf_ppr = VlJurosParcEmbConf_ppr
             objPropostaParcelaRecebidaInfo.VlCorrecaoEmb_ppr = VlCorrecaoEmb_ppr
             objPropostaParcelaRecebidaInfo.VlCorrecaoEmbConf_ppr = VlCorrecaoEmbConf_ppr
-            If IsColumnNull("CapTaxaBol_ppr") Then
-                SetColumnNull("CapTaxaBol_ppr")
-            Else
+            If Not IsColumnNull("CapTaxaBol_ppr") Then
                 objPropostaParcelaRecebidaInfo.CapTaxaBol_ppr = CapTaxaBol_ppr
             End If
             objPropostaParcelaRecebidaInfo.VlTaxaBol_ppr = VlTaxaBol_ppr
@@ -462,34 +414,24 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
             objPropostaParcelaRecebidaInfo.ValDescontoImpostoConf_ppr = ValDescontoImpostoConf_ppr
             objPropostaParcelaRecebidaInfo.DataCad_ppr = DataCad_ppr
             objPropostaParcelaRecebidaInfo.CapRepasse_ppr = CapRepasse_ppr
-            If IsColumnNull("NumeroBanco_ppr") Then
-                SetColumnNull("NumeroBanco_ppr")
-            Else
+            If Not IsColumnNull("NumeroBanco_ppr") Then
                 objPropostaParcelaRecebidaInfo.NumeroBanco_ppr = NumeroBanco_ppr
             End If
-            If IsColumnNull("ContaBanco_ppr") Then
-                SetColumnNull("ContaBanco_ppr")
-            Else
+            If Not IsColumnNull("ContaBanco_ppr") Then
                 objPropostaParcelaRecebidaInfo.ContaBanco_ppr = ContaBanco_ppr
             End If
-            If IsColumnNull("TipoSeguro_ppr") Then
-                SetColumnNull("TipoSeguro_ppr")
-            Else
+            If Not IsColumnNull("TipoSeguro_ppr") Then
                 objPropostaParcelaRecebidaInfo.TipoSeguro_ppr = TipoSeguro_ppr
             End If
             objPropostaParcelaRecebidaInfo.ValorPrincipalPrice_ppr = ValorPrincipalPrice_ppr
             objPropostaParcelaRecebidaInfo.ValorJurosPrice_ppr = ValorJurosPrice_ppr
             objPropostaParcelaRecebidaInfo.CobrarJurosProRataPrimeiroMes_ppr = CobrarJurosProRataPrimeiroMes_ppr
-            If IsColumnNull("CapDescontoCondicional_ppr") Then
-                SetColumnNull("CapDescontoCondicional_ppr")
-            Else
+            If Not IsColumnNull("CapDescontoCondicional_ppr") Then
                 objPropostaParcelaRecebidaInfo.CapDescontoCondicional_ppr = CapDescontoCondicional_ppr
             End If
             objPropostaParcelaRecebidaInfo.ValDescontoCondicional_ppr = ValDescontoCondicional_ppr
             objPropostaParcelaRecebidaInfo.ValDescontoCondicionalConf_ppr = ValDescontoCondicionalConf_ppr
-            If IsColumnNull("NumMdrPreferencial_ppr") Then
-                SetColumnNull("NumMdrPreferencial_ppr")
-            Else
+            If Not IsColumnNull("NumMdrPreferencial_ppr") Then
                 objPropostaParcelaRecebidaInfo.NumMdrPreferencial_ppr = NumMdrPreferencial_ppr
             End If
         End If

@@ -1096,51 +1096,34 @@ Public MustInherit Class _PropostaRecebAuto
 			objPropostaRecebAutoInfo.NumProp_rea = Me.NumProp_rea
 			objPropostaRecebAutoInfo.Agrupado_rea = Me.Agrupado_rea
 			' For a null column the matching info field is not assigned and keeps the value of a
-			' new PropostaRecebAutoInfo. The SetColumnNull call acts on this entity's column,
-			' which is already null.
-			If Me.IsColumnNull(ColumnNames.DataEmis_rea) Then
-				Me.SetColumnNull(ColumnNames.DataEmis_rea)
-			Else
+			' new PropostaRecebAutoInfo.
+			If Not Me.IsColumnNull(ColumnNames.DataEmis_rea) Then
 				objPropostaRecebAutoInfo.DataEmis_rea = Me.DataEmis_rea
 			End If 
-			If Me.IsColumnNull(ColumnNames.ValorPar_rea) Then
-				Me.SetColumnNull(ColumnNames.ValorPar_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValorPar_rea) Then
 				objPropostaRecebAutoInfo.ValorPar_rea = Me.ValorPar_rea
 			End If 
-			If Me.IsColumnNull(ColumnNames.Status_rea) Then
-				Me.SetColumnNull(ColumnNames.Status_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Status_rea) Then
 				objPropostaRecebAutoInfo.Status_rea = Me.Status_rea
 			End If 
 			objPropostaRecebAutoInfo.ComRes_rea = Me.ComRes_rea
 			objPropostaRecebAutoInfo.ValorRes_rea = Me.ValorRes_rea
-			If Me.IsColumnNull(ColumnNames.DataGera_rea) Then
-				Me.SetColumnNull(ColumnNames.DataGera_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataGera_rea) Then
 				objPropostaRecebAutoInfo.DataGera_rea = Me.DataGera_rea
 			End If 
-			If Me.IsColumnNull(ColumnNames.NumArq_rea) Then
-				Me.SetColumnNull(ColumnNames.NumArq_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumArq_rea) Then
 				objPropostaRecebAutoInfo.NumArq_rea = Me.NumArq_rea
 			End If 
 			objPropostaRecebAutoInfo.Antecipado_rea = Me.Antecipado_rea
 			objPropostaRecebAutoInfo.StatusCarteira_rea = Me.StatusCarteira_rea
-			If Me.IsColumnNull(ColumnNames.ValDesc_rea) Then
-				Me.SetColumnNull(ColumnNames.ValDesc_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValDesc_rea) Then
 				objPropostaRecebAutoInfo.ValDesc_rea = Me.ValDesc_rea
 			End If 
-			If Me.IsColumnNull(ColumnNames.ValRecebido_rea) Then
-				Me.SetColumnNull(ColumnNames.ValRecebido_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValRecebido_rea) Then
 				objPropostaRecebAutoInfo.ValRecebido_rea = Me.ValRecebido_rea
 			End If 
 			objPropostaRecebAutoInfo.ValDescontoCondicional_rea = Me.ValDescontoCondicional_rea
-			If Me.IsColumnNull(ColumnNames.DataLimiteDescCond_rea) Then
-				Me.SetColumnNull(ColumnNames.DataLimiteDescCond_rea)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataLimiteDescCond_rea) Then
 				objPropostaRecebAutoInfo.DataLimiteDescCond_rea = Me.DataLimiteDescCond_rea
 			End If 
 		End If

@@ -286,15 +286,11 @@ Partial Public Class _PropostaRecebAutoConfirmado
 
 			' For a null column the Info property is left at its default instead of receiving
 			' a value.
-			If MyBase.IsColumnNull("ValorPar_rea") Then
-				MyBase.SetColumnNull("ValorPar_rea")
-			Else
+			If Not MyBase.IsColumnNull("ValorPar_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.ValorPar_rea = Me.ValorPar_rea
 			End If
 
-			If MyBase.IsColumnNull("Status_rea") Then
-				MyBase.SetColumnNull("Status_rea")
-			Else
+			If Not MyBase.IsColumnNull("Status_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.Status_rea = Me.Status_rea
 			End If
 
@@ -312,43 +308,31 @@ Partial Public Class _PropostaRecebAutoConfirmado
 
 			objPropostaRecebAutoConfirmadoInfo.UsrCad_rea = Me.UsrCad_rea
 
-			If MyBase.IsColumnNull("UsrAlt_rea") Then
-				MyBase.SetColumnNull("UsrAlt_rea")
-			Else
+			If Not MyBase.IsColumnNull("UsrAlt_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.UsrAlt_rea = Me.UsrAlt_rea
 			End If
 
 			objPropostaRecebAutoConfirmadoInfo.OcorrenciaExclusao_rea = Me.OcorrenciaExclusao_rea
 
-			If MyBase.IsColumnNull("DataExclusao_rea") Then
-				MyBase.SetColumnNull("DataExclusao_rea")
-			Else
+			If Not MyBase.IsColumnNull("DataExclusao_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.DataExclusao_rea = Me.DataExclusao_rea
 			End If
 
-			If MyBase.IsColumnNull("DataEmis_rea") Then
-				MyBase.SetColumnNull("DataEmis_rea")
-			Else
+			If Not MyBase.IsColumnNull("DataEmis_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.DataEmis_rea = Me.DataEmis_rea
 			End If
 
-			If MyBase.IsColumnNull("ValDesc_rea") Then
-				MyBase.SetColumnNull("ValDesc_rea")
-			Else
+			If Not MyBase.IsColumnNull("ValDesc_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.ValDesc_rea = Me.ValDesc_rea
 			End If
 
-			If MyBase.IsColumnNull("StatusConstrugiro_rea") Then
-				MyBase.SetColumnNull("StatusConstrugiro_rea")
-			Else
+			If Not MyBase.IsColumnNull("StatusConstrugiro_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.StatusConstrugiro_rea = Me.StatusConstrugiro_rea
 			End If
 
 			objPropostaRecebAutoConfirmadoInfo.ValDescontoCondicional_rea = Me.ValDescontoCondicional_rea
 
-			If MyBase.IsColumnNull("DataLimiteDescCond_rea") Then
-				MyBase.SetColumnNull("DataLimiteDescCond_rea")
-			Else
+			If Not MyBase.IsColumnNull("DataLimiteDescCond_rea") Then
 				objPropostaRecebAutoConfirmadoInfo.DataLimiteDescCond_rea = Me.DataLimiteDescCond_rea
 			End If
 

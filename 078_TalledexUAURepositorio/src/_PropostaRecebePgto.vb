@@ -2932,74 +2932,46 @@ End Sub
 			objPropostaRecebePgtoInfo.NumCont_prpg = Me.NumCont_prpg
 			objPropostaRecebePgtoInfo.Tipo_prpg = Me.Tipo_prpg
 			objPropostaRecebePgtoInfo.NumReceb_prpg = Me.NumReceb_prpg
-			If MyBase.IsColumnNull("BancoChq_prpg") Then
-				MyBase.SetColumnNull("BancoChq_prpg")
-			Else
+			If Not MyBase.IsColumnNull("BancoChq_prpg") Then
 				objPropostaRecebePgtoInfo.BancoChq_prpg = Me.BancoChq_prpg
 			End If
-			If MyBase.IsColumnNull("AgenciaChq_prpg") Then
-				MyBase.SetColumnNull("AgenciaChq_prpg")
-			Else
+			If Not MyBase.IsColumnNull("AgenciaChq_prpg") Then
 				objPropostaRecebePgtoInfo.AgenciaChq_prpg = Me.AgenciaChq_prpg
 			End If
-			If MyBase.IsColumnNull("ContaChq_prpg") Then
-				MyBase.SetColumnNull("ContaChq_prpg")
-			Else
+			If Not MyBase.IsColumnNull("ContaChq_prpg") Then
 				objPropostaRecebePgtoInfo.ContaChq_prpg = Me.ContaChq_prpg
 			End If
-			If MyBase.IsColumnNull("ProrrogaChq_prpg") Then
-				MyBase.SetColumnNull("ProrrogaChq_prpg")
-			Else
+			If Not MyBase.IsColumnNull("ProrrogaChq_prpg") Then
 				objPropostaRecebePgtoInfo.ProrrogaChq_prpg = Me.ProrrogaChq_prpg
 			End If
-			If MyBase.IsColumnNull("Cheque_prpg") Then
-				MyBase.SetColumnNull("Cheque_prpg")
-			Else
+			If Not MyBase.IsColumnNull("Cheque_prpg") Then
 				objPropostaRecebePgtoInfo.Cheque_prpg = Me.Cheque_prpg
 			End If
-			If MyBase.IsColumnNull("DataCad_prpg") Then
-				MyBase.SetColumnNull("DataCad_prpg")
-			Else
+			If Not MyBase.IsColumnNull("DataCad_prpg") Then
 				objPropostaRecebePgtoInfo.DataCad_prpg = Me.DataCad_prpg
 			End If
-			If MyBase.IsColumnNull("Valor_prpg") Then
-				MyBase.SetColumnNull("Valor_prpg")
-			Else
+			If Not MyBase.IsColumnNull("Valor_prpg") Then
 				objPropostaRecebePgtoInfo.Valor_prpg = Me.Valor_prpg
 			End If
-			If MyBase.IsColumnNull("DescTit_prpg") Then
-				MyBase.SetColumnNull("DescTit_prpg")
-			Else
+			If Not MyBase.IsColumnNull("DescTit_prpg") Then
 				objPropostaRecebePgtoInfo.DescTit_prpg = Me.DescTit_prpg
 			End If
-			If MyBase.IsColumnNull("UserResp_prpg") Then
-				MyBase.SetColumnNull("UserResp_prpg")
-			Else
+			If Not MyBase.IsColumnNull("UserResp_prpg") Then
 				objPropostaRecebePgtoInfo.UserResp_prpg = Me.UserResp_prpg
 			End If
-			If MyBase.IsColumnNull("User_prpg") Then
-				MyBase.SetColumnNull("User_prpg")
-			Else
+			If Not MyBase.IsColumnNull("User_prpg") Then
 				objPropostaRecebePgtoInfo.User_prpg = Me.User_prpg
 			End If
-			If MyBase.IsColumnNull("Status_prpg") Then
-				MyBase.SetColumnNull("Status_prpg")
-			Else
+			If Not MyBase.IsColumnNull("Status_prpg") Then
 				objPropostaRecebePgtoInfo.Status_prpg = Me.Status_prpg
 			End If
-			If MyBase.IsColumnNull("DataDev_prpg") Then
-				MyBase.SetColumnNull("DataDev_prpg")
-			Else
+			If Not MyBase.IsColumnNull("DataDev_prpg") Then
 				objPropostaRecebePgtoInfo.DataDev_prpg = Me.DataDev_prpg
 			End If
-			If MyBase.IsColumnNull("Cliente_prpg") Then
-				MyBase.SetColumnNull("Cliente_prpg")
-			Else
+			If Not MyBase.IsColumnNull("Cliente_prpg") Then
 				objPropostaRecebePgtoInfo.Cliente_prpg = Me.Cliente_prpg
 			End If
-			If MyBase.IsColumnNull("DataConciliacao_prpg") Then
-				MyBase.SetColumnNull("DataConciliacao_prpg")
-			Else
+			If Not MyBase.IsColumnNull("DataConciliacao_prpg") Then
 				objPropostaRecebePgtoInfo.DataConciliacao_prpg = Me.DataConciliacao_prpg
 			End If
 				objPropostaRecebePgtoInfo.Empresa_prpg = Me.Empresa_prpg

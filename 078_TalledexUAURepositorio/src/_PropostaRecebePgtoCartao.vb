@@ -2097,39 +2097,25 @@ End Class
 		' For a NULL column, the matching info field is left unassigned, so the info keeps
 		' whatever value a new PropostaRecebePgtoCartaoInfo starts with. The values come from
 		' the row the cursor is on.
-		If Me.IsColumnNull("TotalParcelas_prpc") Then
-			SetColumnNull("TotalParcelas_prpc")
-		Else
+		If Not Me.IsColumnNull("TotalParcelas_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.TotalParcelas_prpc = TotalParcelas_prpc
 		End If
-		If Me.IsColumnNull("NumResumoVenda_prpc") Then
-			SetColumnNull("NumResumoVenda_prpc")
-		Else
+		If Not Me.IsColumnNull("NumResumoVenda_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.NumResumoVenda_prpc = NumResumoVenda_prpc
 		End If
-		If Me.IsColumnNull("Empresa_prpc") Then
-			SetColumnNull("Empresa_prpc")
-		Else
+		If Not Me.IsColumnNull("Empresa_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.Empresa_prpc = Empresa_prpc
 		End If
-		If Me.IsColumnNull("Banco_prpc") Then
-			SetColumnNull("Banco_prpc")
-		Else
+		If Not Me.IsColumnNull("Banco_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.Banco_prpc = Banco_prpc
 		End If
-		If Me.IsColumnNull("Conta_prpc") Then
-			SetColumnNull("Conta_prpc")
-		Else
+		If Not Me.IsColumnNull("Conta_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.Conta_prpc = Conta_prpc
 		End If
-		If Me.IsColumnNull("NumEs_prpc") Then
-			SetColumnNull("NumEs_prpc")
-		Else
+		If Not Me.IsColumnNull("NumEs_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.NumEs_prpc = NumEs_prpc
 		End If
-		If Me.IsColumnNull("EntSai_prpc") Then
-			SetColumnNull("EntSai_prpc")
-		Else
+		If Not Me.IsColumnNull("EntSai_prpc") Then
 			objPropostaRecebePgtoCartaoInfo.EntSai_prpc = EntSai_prpc
 		End If
 

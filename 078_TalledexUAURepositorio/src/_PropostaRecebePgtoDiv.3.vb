@@ -655,25 +655,19 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
 
             ' CapTaxaBol_rpd is one of the nullable columns that AddNew writes with
             ' SetColumnNull, so it is tested here before reading its typed property.
-            If (IsColumnNull("CapTaxaBol_rpd")) Then
-                SetColumnNull("CapTaxaBol_rpd")
-            Else
+            If Not IsColumnNull("CapTaxaBol_rpd") Then
                 objPropostaRecebePgtoDivInfo.CapTaxaBol_rpd = Me.CapTaxaBol_rpd
             End If
 
             objPropostaRecebePgtoDivInfo.CapDescontoCusta_rpd = Me.CapDescontoCusta_rpd
 
-            If (IsColumnNull("CapDescontoCondicional_rpd")) Then
-                SetColumnNull("CapDescontoCondicional_rpd")
-            Else
+            If Not IsColumnNull("CapDescontoCondicional_rpd") Then
                 objPropostaRecebePgtoDivInfo.CapDescontoCondicional_rpd = Me.CapDescontoCondicional_rpd
             End If
 
             objPropostaRecebePgtoDivInfo.CapRepasse_rpd = Me.CapRepasse_rpd
 
-            If (IsColumnNull("PercentDescAntec_rpd")) Then
-                SetColumnNull("PercentDescAntec_rpd")
-            Else
+            If Not IsColumnNull("PercentDescAntec_rpd") Then
                 objPropostaRecebePgtoDivInfo.PercentDescAntec_rpd = Me.PercentDescAntec_rpd
             End If
 
@@ -689,15 +683,11 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
 
             objPropostaRecebePgtoDivInfo.PercentDescontoImposto_rpd = Me.PercentDescontoImposto_rpd
 
-            If (IsColumnNull("HistLancRec_rpd")) Then
-                SetColumnNull("HistLancRec_rpd")
-            Else
+            If Not IsColumnNull("HistLancRec_rpd") Then
                 objPropostaRecebePgtoDivInfo.HistLancRec_rpd = Me.HistLancRec_rpd
             End If
 
-            If (IsColumnNull("DataContabil_rpd")) Then
-                SetColumnNull("DataContabil_rpd")
-            Else
+            If Not IsColumnNull("DataContabil_rpd") Then
                 objPropostaRecebePgtoDivInfo.DataContabil_rpd = Me.DataContabil_rpd
             End If
 
@@ -707,9 +697,7 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
 
             objPropostaRecebePgtoDivInfo.PercentDescontoCondicional_rpd = Me.PercentDescontoCondicional_rpd
 
-            If (IsColumnNull("NumMdr_rpd")) Then
-                SetColumnNull("NumMdr_rpd")
-            Else
+            If Not IsColumnNull("NumMdr_rpd") Then
                 objPropostaRecebePgtoDivInfo.NumMdr_rpd = Me.NumMdr_rpd
             End If
 

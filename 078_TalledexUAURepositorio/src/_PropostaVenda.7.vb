@@ -38,35 +38,22 @@ Partial Public MustInherit Class _PropostaVenda
             ' For a nullable column, the info member is assigned only when the column holds a
             ' value. On null it keeps the value a new PropostaVendaInfo starts with, so a caller
             ' cannot tell a null column from that starting value by looking at the member alone.
-            ' SetColumnNull acts on this entity, not on myEntityInfo.
-            If MyBase.IsColumnNull("UsrAprov_pven") Then
-                MyBase.SetColumnNull("UsrAprov_pven")
-            Else
+            If Not MyBase.IsColumnNull("UsrAprov_pven") Then
                 myEntityInfo.UsrAprov_pven = Me.UsrAprov_pven
             End If
-            If MyBase.IsColumnNull("DataAprov_pven") Then
-                MyBase.SetColumnNull("DataAprov_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataAprov_pven") Then
                 myEntityInfo.DataAprov_pven = Me.DataAprov_pven
             End If
-            If MyBase.IsColumnNull("UsrCancel_pven") Then
-                MyBase.SetColumnNull("UsrCancel_pven")
-            Else
+            If Not MyBase.IsColumnNull("UsrCancel_pven") Then
                 myEntityInfo.UsrCancel_pven = Me.UsrCancel_pven
             End If
-            If MyBase.IsColumnNull("DataCancel_pven") Then
-                MyBase.SetColumnNull("DataCancel_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataCancel_pven") Then
                 myEntityInfo.DataCancel_pven = Me.DataCancel_pven
             End If
-            If MyBase.IsColumnNull("UsrConf_pven") Then
-                MyBase.SetColumnNull("UsrConf_pven")
-            Else
+            If Not MyBase.IsColumnNull("UsrConf_pven") Then
                 myEntityInfo.UsrConf_pven = Me.UsrConf_pven
             End If
-            If MyBase.IsColumnNull("DataConf_pven") Then
-                MyBase.SetColumnNull("DataConf_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataConf_pven") Then
                 myEntityInfo.DataConf_pven = Me.DataConf_pven
             End If
             myEntityInfo.StatusAprov_pven = Me.StatusAprov_pven
@@ -88,29 +75,19 @@ Partial Public MustInherit Class _PropostaVenda
             myEntityInfo.AntecipaCorrecao_pven = Me.AntecipaCorrecao_pven
             myEntityInfo.CobrarJurosRecPosChave_pven = Me.CobrarJurosRecPosChave_pven
             myEntityInfo.TipoVenda_pven = Me.TipoVenda_pven
-            If MyBase.IsColumnNull("CodDvg_pven") Then
-                MyBase.SetColumnNull("CodDvg_pven")
-            Else
+            If Not MyBase.IsColumnNull("CodDvg_pven") Then
                 myEntityInfo.CodDvg_pven = Me.CodDvg_pven
             End If
-            If MyBase.IsColumnNull("NumFin_pven") Then
-                MyBase.SetColumnNull("NumFin_pven")
-            Else
+            If Not MyBase.IsColumnNull("NumFin_pven") Then
                 myEntityInfo.NumFin_pven = Me.NumFin_pven
             End If
-            If MyBase.IsColumnNull("CodHrq_pven") Then
-                MyBase.SetColumnNull("CodHrq_pven")
-            Else
+            If Not MyBase.IsColumnNull("CodHrq_pven") Then
                 myEntityInfo.CodHrq_pven = Me.CodHrq_pven
             End If
-            If MyBase.IsColumnNull("NumComissao_pven") Then
-                MyBase.SetColumnNull("NumComissao_pven")
-            Else
+            If Not MyBase.IsColumnNull("NumComissao_pven") Then
                 myEntityInfo.NumComissao_pven = Me.NumComissao_pven
             End If
-            If MyBase.IsColumnNull("Obs_pven") Then
-                MyBase.SetColumnNull("Obs_pven")
-            Else
+            If Not MyBase.IsColumnNull("Obs_pven") Then
                 myEntityInfo.Obs_pven = Me.Obs_pven
             End If
             myEntityInfo.MultaFracionada_pven = Me.MultaFracionada_pven
@@ -118,9 +95,7 @@ Partial Public MustInherit Class _PropostaVenda
             ' PeriodoMesReajuste is checked for null before it is copied, while PeriodoMesJuros
             ' further down is copied directly. The two month periods therefore behave differently
             ' when their column is null.
-            If MyBase.IsColumnNull("PeriodoMesReajuste_pven") Then
-                MyBase.SetColumnNull("PeriodoMesReajuste_pven")
-            Else
+            If Not MyBase.IsColumnNull("PeriodoMesReajuste_pven") Then
                 myEntityInfo.PeriodoMesReajuste_pven = Me.PeriodoMesReajuste_pven
             End If
             myEntityInfo.DataProposta_pven = Me.DataProposta_pven
@@ -131,105 +106,67 @@ Partial Public MustInherit Class _PropostaVenda
             myEntityInfo.JurosAnual_pven = Me.JurosAnual_pven
             myEntityInfo.PeriodoMesJuros_pven = Me.PeriodoMesJuros_pven
             myEntityInfo.AnteciparCorrecaoProxPer_pven = Me.AnteciparCorrecaoProxPer_pven
-            If MyBase.IsColumnNull("Anexos_pven") Then
-                MyBase.SetColumnNull("Anexos_pven")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_pven") Then
                 myEntityInfo.Anexos_pven = Me.Anexos_pven
             End If
-            If MyBase.IsColumnNull("PorcOportunidade_pven") Then
-                MyBase.SetColumnNull("PorcOportunidade_pven")
-            Else
+            If Not MyBase.IsColumnNull("PorcOportunidade_pven") Then
                 myEntityInfo.PorcOportunidade_pven = Me.PorcOportunidade_pven
             End If
             myEntityInfo.AteHabiteSe_pven = Me.AteHabiteSe_pven
             myEntityInfo.RET_pven = Me.RET_pven
-            If MyBase.IsColumnNull("NumRet_pven") Then
-                MyBase.SetColumnNull("NumRet_pven")
-            Else
+            If Not MyBase.IsColumnNull("NumRet_pven") Then
                 myEntityInfo.NumRet_pven = Me.NumRet_pven
             End If
-            If MyBase.IsColumnNull("NumCsf_pven") Then
-                MyBase.SetColumnNull("NumCsf_pven")
-            Else
+            If Not MyBase.IsColumnNull("NumCsf_pven") Then
                 myEntityInfo.NumCsf_pven = Me.NumCsf_pven
             End If
             ' The contract start and end dates are copied independently of each other. A row may
             ' carry one of them without the other, and the info object then holds only the one
             ' that was present.
-            If MyBase.IsColumnNull("DataIniContrato_pven") Then
-                MyBase.SetColumnNull("DataIniContrato_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataIniContrato_pven") Then
                 myEntityInfo.DataIniContrato_pven = Me.DataIniContrato_pven
             End If
-            If MyBase.IsColumnNull("DataFimContrato_pven") Then
-                MyBase.SetColumnNull("DataFimContrato_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataFimContrato_pven") Then
                 myEntityInfo.DataFimContrato_pven = Me.DataFimContrato_pven
             End If
             myEntityInfo.TipoFianca_pven = Me.TipoFianca_pven
-            If MyBase.IsColumnNull("Txt1Fianca_pven") Then
-                MyBase.SetColumnNull("Txt1Fianca_pven")
-            Else
+            If Not MyBase.IsColumnNull("Txt1Fianca_pven") Then
                 myEntityInfo.Txt1Fianca_pven = Me.Txt1Fianca_pven
             End If
-            If MyBase.IsColumnNull("Txt2Fianca_pven") Then
-                MyBase.SetColumnNull("Txt2Fianca_pven")
-            Else
+            If Not MyBase.IsColumnNull("Txt2Fianca_pven") Then
                 myEntityInfo.Txt2Fianca_pven = Me.Txt2Fianca_pven
             End If
-            If MyBase.IsColumnNull("Txt3Fianca_pven") Then
-                MyBase.SetColumnNull("Txt3Fianca_pven")
-            Else
+            If Not MyBase.IsColumnNull("Txt3Fianca_pven") Then
                 myEntityInfo.Txt3Fianca_pven = Me.Txt3Fianca_pven
             End If
-            If MyBase.IsColumnNull("DataFianca_pven") Then
-                MyBase.SetColumnNull("DataFianca_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataFianca_pven") Then
                 myEntityInfo.DataFianca_pven = Me.DataFianca_pven
             End If
-            If MyBase.IsColumnNull("ValFianca_pven") Then
-                MyBase.SetColumnNull("ValFianca_pven")
-            Else
+            If Not MyBase.IsColumnNull("ValFianca_pven") Then
                 myEntityInfo.ValFianca_pven = Me.ValFianca_pven
             End If
-            If MyBase.IsColumnNull("NomeSegIncendio_pven") Then
-                MyBase.SetColumnNull("NomeSegIncendio_pven")
-            Else
+            If Not MyBase.IsColumnNull("NomeSegIncendio_pven") Then
                 myEntityInfo.NomeSegIncendio_pven = Me.NomeSegIncendio_pven
             End If
-            If MyBase.IsColumnNull("ApoliceSegIncendio_pven") Then
-                MyBase.SetColumnNull("ApoliceSegIncendio_pven")
-            Else
+            If Not MyBase.IsColumnNull("ApoliceSegIncendio_pven") Then
                 myEntityInfo.ApoliceSegIncendio_pven = Me.ApoliceSegIncendio_pven
             End If
-            If MyBase.IsColumnNull("ValSegIncendio_pven") Then
-                MyBase.SetColumnNull("ValSegIncendio_pven")
-            Else
+            If Not MyBase.IsColumnNull("ValSegIncendio_pven") Then
                 myEntityInfo.ValSegIncendio_pven = Me.ValSegIncendio_pven
             End If
-            If MyBase.IsColumnNull("DataVencSegIncendio_pven") Then
-                MyBase.SetColumnNull("DataVencSegIncendio_pven")
-            Else
+            If Not MyBase.IsColumnNull("DataVencSegIncendio_pven") Then
                 myEntityInfo.DataVencSegIncendio_pven = Me.DataVencSegIncendio_pven
             End If
-            If MyBase.IsColumnNull("ContratoCEF_pven") Then
-                MyBase.SetColumnNull("ContratoCEF_pven")
-            Else
+            If Not MyBase.IsColumnNull("ContratoCEF_pven") Then
                 myEntityInfo.ContratoCEF_pven = Me.ContratoCEF_pven
             End If
-            If MyBase.IsColumnNull("HistLanc_pven") Then
-                MyBase.SetColumnNull("HistLanc_pven")
-            Else
+            If Not MyBase.IsColumnNull("HistLanc_pven") Then
                 myEntityInfo.HistLanc_pven = Me.HistLanc_pven
             End If
-            If MyBase.IsColumnNull("HistLancRec_pven") Then
-                MyBase.SetColumnNull("HistLancRec_pven")
-            Else
+            If Not MyBase.IsColumnNull("HistLancRec_pven") Then
                 myEntityInfo.HistLancRec_pven = Me.HistLancRec_pven
             End If
-            If MyBase.IsColumnNull("HistLancJurosCorrecao_pven") Then
-                MyBase.SetColumnNull("HistLancJurosCorrecao_pven")
-            Else
+            If Not MyBase.IsColumnNull("HistLancJurosCorrecao_pven") Then
                 myEntityInfo.HistLancJurosCorrecao_pven = Me.HistLancJurosCorrecao_pven
             End If
             myEntityInfo.SPEDPisCofins_pven = Me.SPEDPisCofins_pven
@@ -237,40 +174,26 @@ Partial Public MustInherit Class _PropostaVenda
             myEntityInfo.DiaRepasse_pven = Me.DiaRepasse_pven
             myEntityInfo.CobrarImposto_pven = Me.CobrarImposto_pven
             myEntityInfo.CobrarTaxaAdm_pven = Me.CobrarTaxaAdm_pven
-            If MyBase.IsColumnNull("NumPcb_pven") Then
-                MyBase.SetColumnNull("NumPcb_pven")
-            Else
+            If Not MyBase.IsColumnNull("NumPcb_pven") Then
                 myEntityInfo.NumPcb_pven = Me.NumPcb_pven
             End If
             myEntityInfo.UtilizarDescUltimaParc_pven = Me.UtilizarDescUltimaParc_pven
-            If MyBase.IsColumnNull("TipoContrato_pven") Then
-                MyBase.SetColumnNull("TipoContrato_pven")
-            Else
+            If Not MyBase.IsColumnNull("TipoContrato_pven") Then
                 myEntityInfo.TipoContrato_pven = Me.TipoContrato_pven
             End If
-            If MyBase.IsColumnNull("MetodoAmortizacao_pven") Then
-                MyBase.SetColumnNull("MetodoAmortizacao_pven")
-            Else
+            If Not MyBase.IsColumnNull("MetodoAmortizacao_pven") Then
                 myEntityInfo.MetodoAmortizacao_pven = Me.MetodoAmortizacao_pven
             End If
-            If MyBase.IsColumnNull("IndicPrecoPreObra_pven") Then
-                MyBase.SetColumnNull("IndicPrecoPreObra_pven")
-            Else
+            If Not MyBase.IsColumnNull("IndicPrecoPreObra_pven") Then
                 myEntityInfo.IndicPrecoPreObra_pven = Me.IndicPrecoPreObra_pven
             End If
-            If MyBase.IsColumnNull("IndicePrecoPosObra_pven") Then
-                MyBase.SetColumnNull("IndicePrecoPosObra_pven")
-            Else
+            If Not MyBase.IsColumnNull("IndicePrecoPosObra_pven") Then
                 myEntityInfo.IndicePrecoPosObra_pven = Me.IndicePrecoPosObra_pven
             End If
-            If MyBase.IsColumnNull("JurosAnualPercent_pven") Then
-                MyBase.SetColumnNull("JurosAnualPercent_pven")
-            Else
+            If Not MyBase.IsColumnNull("JurosAnualPercent_pven") Then
                 myEntityInfo.JurosAnualPercent_pven = Me.JurosAnualPercent_pven
             End If
-            If MyBase.IsColumnNull("AplicacaoJuros_pven") Then
-                MyBase.SetColumnNull("AplicacaoJuros_pven")
-            Else
+            If Not MyBase.IsColumnNull("AplicacaoJuros_pven") Then
                 myEntityInfo.AplicacaoJuros_pven = Me.AplicacaoJuros_pven
             End If
             myEntityInfo.TermoReserva_pven = Me.TermoReserva_pven

@@ -744,9 +744,7 @@ Public MustInherit Class _PropostaVendaSeguro
 
             objPropostaVendaSeguroInfo.DataCad_pvseg = Me.DataCad_pvseg
 
-            If Me.IsColumnNull("Cap_pvseg") Then
-                MyBase.SetColumnNull("Cap_pvseg")
-            Else
+            If Not Me.IsColumnNull("Cap_pvseg") Then
                 objPropostaVendaSeguroInfo.Cap_pvseg = Me.Cap_pvseg
             End If
 

@@ -1667,21 +1667,15 @@ Public Function GetInfoData() As ProrrogaInfo
 		objProrrogaInfo.NumProrrog_Pro = Me.NumProrrog_Pro
 
 		' A null column leaves the matching property of the returned object unassigned.
-		If Me.IsColumnNull(ColumnNames.Data_Pro) Then
-			Me.SetColumnNull(ColumnNames.Data_Pro)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Data_Pro) Then
 			objProrrogaInfo.Data_Pro = Me.Data_Pro
 		End If
 
-		If Me.IsColumnNull(ColumnNames.Usr_Pro) Then
-			Me.SetColumnNull(ColumnNames.Usr_Pro)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Usr_Pro) Then
 			objProrrogaInfo.Usr_Pro = Me.Usr_Pro
 		End If
 
-		If Me.IsColumnNull(ColumnNames.DataCad_Pro) Then
-			Me.SetColumnNull(ColumnNames.DataCad_Pro)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.DataCad_Pro) Then
 			objProrrogaInfo.DataCad_Pro = Me.DataCad_Pro
 		End If
 

@@ -578,14 +578,10 @@ End Function
             objInfo.NumProrrog_ProR = Me.NumProrrog_ProR
             ' Date and user are copied only when they are not null, so the info object keeps its
             ' own defaults for null columns.
-            If MyBase.IsColumnNull(ColumnNames.Data_ProR) Then
-                MyBase.SetColumnNull(ColumnNames.Data_ProR)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Data_ProR) Then
                 objInfo.Data_ProR = Me.Data_ProR
             End If
-            If MyBase.IsColumnNull(ColumnNames.Usuario_ProR) Then
-                MyBase.SetColumnNull(ColumnNames.Usuario_ProR)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Usuario_ProR) Then
                 objInfo.Usuario_ProR = Me.Usuario_ProR
             End If
         End If

@@ -859,63 +859,41 @@ Public MustInherit Class _Prospect
             ' For a null column the matching vInfo property is left unset, so the caller sees
             ' vInfo's own default for it. Non-nullable columns such as Tipo_ppt are copied
             ' directly.
-            If MyBase.IsColumnNull("Nome_ppt") Then
-                MyBase.SetColumnNull("Nome_ppt")
-            Else
+            If Not MyBase.IsColumnNull("Nome_ppt") Then
                 vInfo.Nome_ppt = Nome_ppt
             End If
             vInfo.Tipo_ppt = Tipo_ppt
-            If MyBase.IsColumnNull("CPF_ppt") Then
-                MyBase.SetColumnNull("CPF_ppt")
-            Else
+            If Not MyBase.IsColumnNull("CPF_ppt") Then
                 vInfo.CPF_ppt = CPF_ppt
             End If
             vInfo.DataCad_ppt = DataCad_ppt
             vInfo.UsrCad_ppt = UsrCad_ppt
-            If MyBase.IsColumnNull("DataNasc_ppt") Then
-                MyBase.SetColumnNull("DataNasc_ppt")
-            Else
+            If Not MyBase.IsColumnNull("DataNasc_ppt") Then
                 vInfo.DataNasc_ppt = DataNasc_ppt
             End If
-            If MyBase.IsColumnNull("Email_ppt") Then
-                MyBase.SetColumnNull("Email_ppt")
-            Else
+            If Not MyBase.IsColumnNull("Email_ppt") Then
                 vInfo.Email_ppt = Email_ppt
             End If
             vInfo.NumCcm_ppt = NumCcm_ppt
-            If MyBase.IsColumnNull("CodPesRespons_ppt") Then
-                MyBase.SetColumnNull("CodPesRespons_ppt")
-            Else
+            If Not MyBase.IsColumnNull("CodPesRespons_ppt") Then
                 vInfo.CodPesRespons_ppt = CodPesRespons_ppt
             End If
-            If MyBase.IsColumnNull("CodPes_ppt") Then
-                MyBase.SetColumnNull("CodPes_ppt")
-            Else
+            If Not MyBase.IsColumnNull("CodPes_ppt") Then
                 vInfo.CodPes_ppt = CodPes_ppt
             End If
-            If MyBase.IsColumnNull("Contato_ppt") Then
-                MyBase.SetColumnNull("Contato_ppt")
-            Else
+            If Not MyBase.IsColumnNull("Contato_ppt") Then
                 vInfo.Contato_ppt = Contato_ppt
             End If
-            If MyBase.IsColumnNull("Anexos_ppt") Then
-                MyBase.SetColumnNull("Anexos_ppt")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_ppt") Then
                 vInfo.Anexos_ppt = Anexos_ppt
             End If
-            If MyBase.IsColumnNull("CodDvg_ppt") Then
-                MyBase.SetColumnNull("CodDvg_ppt")
-            Else
+            If Not MyBase.IsColumnNull("CodDvg_ppt") Then
                 vInfo.CodDvg_ppt = CodDvg_ppt
             End If
-            If MyBase.IsColumnNull("NumLca_ppt") Then
-                MyBase.SetColumnNull("NumLca_ppt")
-            Else
+            If Not MyBase.IsColumnNull("NumLca_ppt") Then
                 vInfo.NumLca_ppt = NumLca_ppt
             End If
-            If MyBase.IsColumnNull("BloqueioLgpd_ppt") Then
-                MyBase.SetColumnNull("BloqueioLgpd_ppt")
-            Else
+            If Not MyBase.IsColumnNull("BloqueioLgpd_ppt") Then
                 vInfo.BloqueioLgpd_ppt = BloqueioLgpd_ppt
             End If
         End If

@@ -1517,14 +1517,10 @@ Public MustInherit Class _ProspectAgrupRelacionamento
 			objProspectAgrupRelacionamentoInfo.DataCad_par = Me.DataCad_par
 			' A null date leaves the matching date in the info unassigned, so it keeps the default
 			' DateTime.
-			If IsColumnNull("DataPrev_par") Then
-				Me.SetColumnNull("DataPrev_par")
-			Else
+			If Not IsColumnNull("DataPrev_par") Then
 				objProspectAgrupRelacionamentoInfo.DataPrev_par = Me.DataPrev_par
 			End If
-			If IsColumnNull("DataFim_par") Then
-				Me.SetColumnNull("DataFim_par")
-			Else
+			If Not IsColumnNull("DataFim_par") Then
 				objProspectAgrupRelacionamentoInfo.DataFim_par = Me.DataFim_par
 			End If
 			objProspectAgrupRelacionamentoInfo.Tipo_par = Me.Tipo_par

@@ -239,14 +239,10 @@ Public MustInherit Class _ProspectDependente
             objInfo.NumPptDep_Pdep = Me.NumPptDep_Pdep
             ' When a column is null, the info field is left at its default value instead of
             ' being given a value.
-            If MyBase.IsColumnNull(ColumnNames.DataCasam_Pdep) Then
-                MyBase.SetColumnNull(ColumnNames.DataCasam_Pdep)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataCasam_Pdep) Then
                 objInfo.DataCasam_Pdep = Me.DataCasam_Pdep
             End If
-            If MyBase.IsColumnNull(ColumnNames.Cartorio_Pdep) Then
-                MyBase.SetColumnNull(ColumnNames.Cartorio_Pdep)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Cartorio_Pdep) Then
                 objInfo.Cartorio_Pdep = Me.Cartorio_Pdep
             End If
             objInfo.UsrCad_Pdep = Me.UsrCad_Pdep

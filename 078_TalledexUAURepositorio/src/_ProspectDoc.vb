@@ -938,45 +938,31 @@ Public class ProspectDocColumnNames
                
                ' A null column is not copied, so the matching field of the returned info object
                ' stays unset.
-               If IsColumnNull("OrgaoEmissor_ppd") then
-                   SetColumnNull("OrgaoEmissor_ppd")
-                   Else
+               If Not IsColumnNull("OrgaoEmissor_ppd") Then
                obj.OrgaoEmissor_ppd = Me.OrgaoEmissor_ppd
                End If
 
-               If IsColumnNull("CodNacao_ppd") then
-                   SetColumnNull("CodNacao_ppd")
-                   Else
+               If Not IsColumnNull("CodNacao_ppd") Then
                obj.CodNacao_ppd = Me.CodNacao_ppd
                End If
 
-               If IsColumnNull("UfDoc_ppd") then
-                   SetColumnNull("UfDoc_ppd")
-                   Else
+               If Not IsColumnNull("UfDoc_ppd") Then
                obj.UfDoc_ppd = Me.UfDoc_ppd
                End If
 
-               If IsColumnNull("DataDoc_ppd") then
-                   SetColumnNull("DataDoc_ppd")
-                   Else
+               If Not IsColumnNull("DataDoc_ppd") Then
                obj.DataDoc_ppd = Me.DataDoc_ppd
                End If
 
-               If IsColumnNull("DataValidade_ppd") then
-                   SetColumnNull("DataValidade_ppd")
-                   Else
+               If Not IsColumnNull("DataValidade_ppd") Then
                obj.DataValidade_ppd = Me.DataValidade_ppd
                End If
 
-               If IsColumnNull("DataAlt_ppd") then
-                   SetColumnNull("DataAlt_ppd")
-                   Else
+               If Not IsColumnNull("DataAlt_ppd") Then
                obj.DataAlt_ppd = Me.DataAlt_ppd
                End If
 
-               If IsColumnNull("UsrAlt_ppd") then
-                   SetColumnNull("UsrAlt_ppd")
-                   Else
+               If Not IsColumnNull("UsrAlt_ppd") Then
                obj.UsrAlt_ppd = Me.UsrAlt_ppd
                End If
                

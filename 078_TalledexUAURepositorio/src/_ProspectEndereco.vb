@@ -2818,107 +2818,77 @@ Public MustInherit Class _ProspectEndereco
         ' returned info.
         objProspectEnderecoInfo.NumPpt_pend = Me.NumPpt_pend
         objProspectEnderecoInfo.Tipo_pend = Me.Tipo_pend
-        If Me.IsColumnNull("Endereco_pend") Then
-            MyBase.SetColumnNull("Endereco_pend")
-        Else
+        If Not Me.IsColumnNull("Endereco_pend") Then
             objProspectEnderecoInfo.Endereco_pend = Me.Endereco_pend
 
         End If
 
-        If Me.IsColumnNull("Bairro_pend") Then
-            MyBase.SetColumnNull("Bairro_pend")
-        Else
+        If Not Me.IsColumnNull("Bairro_pend") Then
             objProspectEnderecoInfo.Bairro_pend = Me.Bairro_pend
 
         End If
 
-        If Me.IsColumnNull("Cidade_pend") Then
-            MyBase.SetColumnNull("Cidade_pend")
-        Else
+        If Not Me.IsColumnNull("Cidade_pend") Then
             objProspectEnderecoInfo.Cidade_pend = Me.Cidade_pend
 
         End If
 
-        If Me.IsColumnNull("UF_pend") Then
-            MyBase.SetColumnNull("UF_pend")
-        Else
+        If Not Me.IsColumnNull("UF_pend") Then
             objProspectEnderecoInfo.UF_pend = Me.UF_pend
 
         End If
 
-        If Me.IsColumnNull("CEP_pend") Then
-            MyBase.SetColumnNull("CEP_pend")
-        Else
+        If Not Me.IsColumnNull("CEP_pend") Then
             objProspectEnderecoInfo.CEP_pend = Me.CEP_pend
 
         End If
 
-        If Me.IsColumnNull("NumEnd_pend") Then
-            MyBase.SetColumnNull("NumEnd_pend")
-        Else
+        If Not Me.IsColumnNull("NumEnd_pend") Then
             objProspectEnderecoInfo.NumEnd_pend = Me.NumEnd_pend
 
         End If
 
-        If Me.IsColumnNull("ComplEndereco_pend") Then
-            MyBase.SetColumnNull("ComplEndereco_pend")
-        Else
+        If Not Me.IsColumnNull("ComplEndereco_pend") Then
             objProspectEnderecoInfo.ComplEndereco_pend = Me.ComplEndereco_pend
 
         End If
 
-        If Me.IsColumnNull("ReferEnd_pend") Then
-            MyBase.SetColumnNull("ReferEnd_pend")
-        Else
+        If Not Me.IsColumnNull("ReferEnd_pend") Then
             objProspectEnderecoInfo.ReferEnd_pend = Me.ReferEnd_pend
 
         End If
 
-        If Me.IsColumnNull("Proprio_pend") Then
-            MyBase.SetColumnNull("Proprio_pend")
-        Else
+        If Not Me.IsColumnNull("Proprio_pend") Then
             objProspectEnderecoInfo.Proprio_pend = Me.Proprio_pend
 
         End If
 
-        If Me.IsColumnNull("NumCid_pend") Then
-            MyBase.SetColumnNull("NumCid_pend")
-        Else
+        If Not Me.IsColumnNull("NumCid_pend") Then
             objProspectEnderecoInfo.NumCid_pend = Me.NumCid_pend
 
         End If
 
-        If Me.IsColumnNull("NumBrr_pend") Then
-            MyBase.SetColumnNull("NumBrr_pend")
-        Else
+        If Not Me.IsColumnNull("NumBrr_pend") Then
             objProspectEnderecoInfo.NumBrr_pend = Me.NumBrr_pend
 
         End If
 
-        If Me.IsColumnNull("NumLogr_pend") Then
-            MyBase.SetColumnNull("NumLogr_pend")
-        Else
+        If Not Me.IsColumnNull("NumLogr_pend") Then
             objProspectEnderecoInfo.NumLogr_pend = Me.NumLogr_pend
 
         End If
 
-        If Me.IsColumnNull("CodEmp_pend") Then
-            MyBase.SetColumnNull("CodEmp_pend")
-        Else
+        If Not Me.IsColumnNull("CodEmp_pend") Then
             objProspectEnderecoInfo.CodEmp_pend = Me.CodEmp_pend
 
         End If
 
-        If Me.IsColumnNull("NomeEmp_pend") Then
-            MyBase.SetColumnNull("NomeEmp_pend")
-        Else
+        If Not Me.IsColumnNull("NomeEmp_pend") Then
             objProspectEnderecoInfo.NomeEmp_pend = Me.NomeEmp_pend
 
         End If
 
-        If Me.IsColumnNull("TipoEndEmp_pend") Then
-            MyBase.SetColumnNull("TipoEndEmp_pend")
-        Else
+        If Not Me.IsColumnNull("TipoEndEmp_pend") Then
             objProspectEnderecoInfo.TipoEndEmp_pend = Me.TipoEndEmp_pend
 
         End If

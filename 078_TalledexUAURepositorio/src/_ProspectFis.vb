@@ -2957,128 +2957,92 @@ Public MustInherit Class _ProspectFis
  
 			' A null column is not copied, so that member of the returned object keeps the value a
 			' new ProspectFisInfo starts with.
-			If MyBase.IsColumnNull("Sexo_ppf") Then
-				MyBase.SetColumnNull("Sexo_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("Sexo_ppf") Then
 				strProspectFisInfoData.Sexo_ppf = Sexo_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("EstCiv_ppf") Then
-				MyBase.SetColumnNull("EstCiv_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("EstCiv_ppf") Then
 				strProspectFisInfoData.EstCiv_ppf = EstCiv_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RegCasamento_ppf") Then
-				MyBase.SetColumnNull("RegCasamento_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RegCasamento_ppf") Then
 				strProspectFisInfoData.RegCasamento_ppf = RegCasamento_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("Mae_ppf") Then
-				MyBase.SetColumnNull("Mae_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("Mae_ppf") Then
 				strProspectFisInfoData.Mae_ppf = Mae_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("Pai_ppf") Then
-				MyBase.SetColumnNull("Pai_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("Pai_ppf") Then
 				strProspectFisInfoData.Pai_ppf = Pai_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("NumPro_ppf") Then
-				MyBase.SetColumnNull("NumPro_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("NumPro_ppf") Then
 				strProspectFisInfoData.NumPro_ppf = NumPro_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("Renda_ppf") Then
-				MyBase.SetColumnNull("Renda_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("Renda_ppf") Then
 				strProspectFisInfoData.Renda_ppf = Renda_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("Moeda_ppf") Then
-				MyBase.SetColumnNull("Moeda_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("Moeda_ppf") Then
 				strProspectFisInfoData.Moeda_ppf = Moeda_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("Cargo_ppf") Then
-				MyBase.SetColumnNull("Cargo_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("Cargo_ppf") Then
 				strProspectFisInfoData.Cargo_ppf = Cargo_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("CodigoNacao_ppf") Then
-				MyBase.SetColumnNull("CodigoNacao_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("CodigoNacao_ppf") Then
 				strProspectFisInfoData.CodigoNacao_ppf = CodigoNacao_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RefPessoal1_ppf") Then
-				MyBase.SetColumnNull("RefPessoal1_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RefPessoal1_ppf") Then
 				strProspectFisInfoData.RefPessoal1_ppf = RefPessoal1_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RefPessoal1DDD_ppf") Then
-				MyBase.SetColumnNull("RefPessoal1DDD_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RefPessoal1DDD_ppf") Then
 				strProspectFisInfoData.RefPessoal1DDD_ppf = RefPessoal1DDD_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RefPessoal1Fone_ppf") Then
-				MyBase.SetColumnNull("RefPessoal1Fone_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RefPessoal1Fone_ppf") Then
 				strProspectFisInfoData.RefPessoal1Fone_ppf = RefPessoal1Fone_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RefPessoal2_ppf") Then
-				MyBase.SetColumnNull("RefPessoal2_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RefPessoal2_ppf") Then
 				strProspectFisInfoData.RefPessoal2_ppf = RefPessoal2_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RefPessoal2DDD_ppf") Then
-				MyBase.SetColumnNull("RefPessoal2DDD_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RefPessoal2DDD_ppf") Then
 				strProspectFisInfoData.RefPessoal2DDD_ppf = RefPessoal2DDD_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("RefPessoal2Fone_ppf") Then
-				MyBase.SetColumnNull("RefPessoal2Fone_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("RefPessoal2Fone_ppf") Then
 				strProspectFisInfoData.RefPessoal2Fone_ppf = RefPessoal2Fone_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("NumCidNatural_ppf") Then
-				MyBase.SetColumnNull("NumCidNatural_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("NumCidNatural_ppf") Then
 				strProspectFisInfoData.NumCidNatural_ppf = NumCidNatural_ppf
 	    	End If
 
  
-			If MyBase.IsColumnNull("UniaoEstavel_ppf") Then
-				MyBase.SetColumnNull("UniaoEstavel_ppf")
-	    	Else
+			If Not MyBase.IsColumnNull("UniaoEstavel_ppf") Then
 				strProspectFisInfoData.UniaoEstavel_ppf = UniaoEstavel_ppf
 	    	End If
 

@@ -788,20 +788,14 @@ End sub
 			objProspectGrupoRelacionamento.DataCad_pgr = Me.DataCad_pgr
 			' When a nullable column is null, the Info field is not assigned and keeps its default
 			' value.
-			If IsColumnNull("DataFim_pgr") Then
-				Me.SetColumnNull("DataFim_pgr")
-			Else
+			If Not IsColumnNull("DataFim_pgr") Then
 				objProspectGrupoRelacionamento.DataFim_pgr = Me.DataFim_pgr
 			End If
 			objProspectGrupoRelacionamento.UsrCad_pgr = Me.UsrCad_pgr
-			If IsColumnNull("Empresa_pgr") Then
-				Me.SetColumnNull("Empresa_pgr")
-			Else
+			If Not IsColumnNull("Empresa_pgr") Then
 				objProspectGrupoRelacionamento.Empresa_pgr = Me.Empresa_pgr
 			End If
-			If IsColumnNull("Obra_pgr") Then
-				Me.SetColumnNull("Obra_pgr")
-			Else
+			If Not IsColumnNull("Obra_pgr") Then
 				objProspectGrupoRelacionamento.Obra_pgr = Me.Obra_pgr
 			End If
 

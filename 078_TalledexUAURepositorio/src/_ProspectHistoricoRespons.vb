@@ -1418,19 +1418,13 @@ Public MustInherit Class _ProspectHistoricoRespons
             prospecthistoricorespons.Num_phr = Me.Num_phr
             prospecthistoricorespons.CodPesRespons_phr = Me.CodPesRespons_phr
             prospecthistoricorespons.DataCad_phr = Me.DataCad_phr
-            If MyBase.IsColumnNull(ColumnNames.DataFim_phr) Then 
-                MyBase.SetColumnNull(ColumnNames.DataFim_phr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataFim_phr) Then
                 prospecthistoricorespons.DataFim_phr = Me.DataFim_phr
             End If
-            If MyBase.IsColumnNull(ColumnNames.Obs_phr) Then 
-                MyBase.SetColumnNull(ColumnNames.Obs_phr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Obs_phr) Then
                 prospecthistoricorespons.Obs_phr = Me.Obs_phr
             End If
-            If MyBase.IsColumnNull(ColumnNames.UsrCad_phr) Then 
-                MyBase.SetColumnNull(ColumnNames.UsrCad_phr)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrCad_phr) Then
                 prospecthistoricorespons.UsrCad_phr = Me.UsrCad_phr
             End If
         End If

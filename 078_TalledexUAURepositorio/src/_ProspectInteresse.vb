@@ -1039,69 +1039,43 @@ Public MustInherit Class _ProspectInteresse
 		info.Num_ppi = Me.Num_ppi
 		info.NumPpt_ppi = Me.NumPpt_ppi
 		' For a NULL column the matching info member is not assigned and keeps its initial value.
-		If MyBase.IsColumnNull("PrecoIni_ppi") Then
-			MyBase.SetColumnNull("PrecoIni_ppi")
-		Else
+		If Not MyBase.IsColumnNull("PrecoIni_ppi") Then
 			info.PrecoIni_ppi = Me.PrecoIni_ppi
 		End if
-		If MyBase.IsColumnNull("PrecoFim_ppi") Then
-			MyBase.SetColumnNull("PrecoFim_ppi")
-		Else
+		If Not MyBase.IsColumnNull("PrecoFim_ppi") Then
 			info.PrecoFim_ppi = Me.PrecoFim_ppi
 		End if
-		If MyBase.IsColumnNull("TipoImovel_ppi") Then
-			MyBase.SetColumnNull("TipoImovel_ppi")
-		Else
+		If Not MyBase.IsColumnNull("TipoImovel_ppi") Then
 			info.TipoImovel_ppi = Me.TipoImovel_ppi
 		End if
-		If MyBase.IsColumnNull("UsrCad_ppi") Then
-			MyBase.SetColumnNull("UsrCad_ppi")
-		Else
+		If Not MyBase.IsColumnNull("UsrCad_ppi") Then
 			info.UsrCad_ppi = Me.UsrCad_ppi
 		End if
-		If MyBase.IsColumnNull("DataCad_ppi") Then
-			MyBase.SetColumnNull("DataCad_ppi")
-		Else
+		If Not MyBase.IsColumnNull("DataCad_ppi") Then
 			info.DataCad_ppi = Me.DataCad_ppi
 		End if
-		If MyBase.IsColumnNull("Anexos_ppi") Then
-			MyBase.SetColumnNull("Anexos_ppi")
-		Else
+		If Not MyBase.IsColumnNull("Anexos_ppi") Then
 			info.Anexos_ppi = Me.Anexos_ppi
 		End if
-		If MyBase.IsColumnNull("Obs_ppi") Then
-			MyBase.SetColumnNull("Obs_ppi")
-		Else
+		If Not MyBase.IsColumnNull("Obs_ppi") Then
 			info.Obs_ppi = Me.Obs_ppi
 		End if
-		If MyBase.IsColumnNull("UsrAltStatus_ppi") Then
-			MyBase.SetColumnNull("UsrAltStatus_ppi")
-		Else
+		If Not MyBase.IsColumnNull("UsrAltStatus_ppi") Then
 			info.UsrAltStatus_ppi = Me.UsrAltStatus_ppi
 		End if
-		If MyBase.IsColumnNull("DataAltStatus_ppi") Then
-			MyBase.SetColumnNull("DataAltStatus_ppi")
-		Else
+		If Not MyBase.IsColumnNull("DataAltStatus_ppi") Then
 			info.DataAltStatus_ppi = Me.DataAltStatus_ppi
 		End if
-		If MyBase.IsColumnNull("Status_ppi") Then
-			MyBase.SetColumnNull("Status_ppi")
-		Else
+		If Not MyBase.IsColumnNull("Status_ppi") Then
 			info.Status_ppi = Me.Status_ppi
 		End if
-		If MyBase.IsColumnNull("QtdeQuarto_ppi") Then
-			MyBase.SetColumnNull("QtdeQuarto_ppi")
-		Else
+		If Not MyBase.IsColumnNull("QtdeQuarto_ppi") Then
 			info.QtdeQuarto_ppi = Me.QtdeQuarto_ppi
 		End if
-		If MyBase.IsColumnNull("QtdeSuite_ppi") Then
-			MyBase.SetColumnNull("QtdeSuite_ppi")
-		Else
+		If Not MyBase.IsColumnNull("QtdeSuite_ppi") Then
 			info.QtdeSuite_ppi = Me.QtdeSuite_ppi
 		End if
-		If MyBase.IsColumnNull("QtdeGaragem_ppi") Then
-			MyBase.SetColumnNull("QtdeGaragem_ppi")
-		Else
+		If Not MyBase.IsColumnNull("QtdeGaragem_ppi") Then
 			info.QtdeGaragem_ppi = Me.QtdeGaragem_ppi
 		End if
 

@@ -1190,11 +1190,8 @@ Public MustInherit Class _ProspectInteresseBairro
 				objProspectInteresseBairroInfo.NumPpi_pib = Me.NumPpi_pib
 				objProspectInteresseBairroInfo.Num_Pib = Me.Num_Pib
 				objProspectInteresseBairroInfo.NumCid_pib = Me.NumCid_pib
-				' A null NumBrr_pib leaves the info object's value unassigned; the call below only
-				' marks this object's own column as null again.
-				If MyBase.IsColumnNull("NumBrr_pib") Then
-					MyBase.SetColumnNull("NumBrr_pib")
-				Else
+				' A null NumBrr_pib leaves the info object's value unassigned.
+				If Not MyBase.IsColumnNull("NumBrr_pib") Then
 					objProspectInteresseBairroInfo.NumBrr_pib = Me.NumBrr_pib
 				End If
 			End If

@@ -1360,21 +1360,15 @@ Public MustInherit Class _ProspectTel
 			objProspectTelInfo.Fone_ptl = Me.Fone_ptl
 			objProspectTelInfo.DDD_ptl = Me.DDD_ptl
 
-			If Me.IsColumnNull("Ramal_ptl") Then
-               	Me.SetColumnNull("Ramal_ptl")
-			Else
+			If Not Me.IsColumnNull("Ramal_ptl") Then
             	objProspectTelInfo.Ramal_ptl = Me.Ramal_ptl
 			End If
 
-			If Me.IsColumnNull("Tipo_ptl") Then
-               	Me.SetColumnNull("Tipo_ptl")
-			Else
+			If Not Me.IsColumnNull("Tipo_ptl") Then
             	objProspectTelInfo.Tipo_ptl = Me.Tipo_ptl
 			End If
 
-			If Me.IsColumnNull("Principal_ptl") Then
-               	Me.SetColumnNull("Principal_ptl")
-			Else
+			If Not Me.IsColumnNull("Principal_ptl") Then
             	objProspectTelInfo.Principal_ptl = Me.Principal_ptl
 			End If
 

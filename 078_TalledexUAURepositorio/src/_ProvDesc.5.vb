@@ -53,46 +53,45 @@ Partial Public MustInherit Class _ProvDesc
 
 
             ' Each guarded line reads the column only when it is not NULL. Otherwise the info
-            ' property is never assigned and keeps whatever default ProvDescInfo gives it.
-            ' SetColumnNull is called on this entity, not on oEntidadeInfo. The text passed to
-            ' IsColumnNull and SetColumnNull has to match the column name exactly, which is the
-            ' same text ProvDescColumnNames returns.
-            If IsColumnNull("CodEntidade_PD") Then SetColumnNull("CodEntidade_PD") Else oEntidadeInfo.CodEntidade_PD = CodEntidade_PD
-            If IsColumnNull("Cap_PD") Then SetColumnNull("Cap_PD") Else oEntidadeInfo.Cap_PD = Cap_PD
-            If IsColumnNull("UsrAlt_PD") Then SetColumnNull("UsrAlt_PD") Else oEntidadeInfo.UsrAlt_PD = UsrAlt_PD
-            If IsColumnNull("DataAlt_PD") Then SetColumnNull("DataAlt_PD") Else oEntidadeInfo.DataAlt_PD = DataAlt_PD
+            ' property is never assigned and keeps whatever default ProvDescInfo gives it. The text
+            ' passed to IsColumnNull has to match the column name exactly, which is the same text
+            ' ProvDescColumnNames returns.
+            If Not IsColumnNull("CodEntidade_PD") Then oEntidadeInfo.CodEntidade_PD = CodEntidade_PD
+            If Not IsColumnNull("Cap_PD") Then oEntidadeInfo.Cap_PD = Cap_PD
+            If Not IsColumnNull("UsrAlt_PD") Then oEntidadeInfo.UsrAlt_PD = UsrAlt_PD
+            If Not IsColumnNull("DataAlt_PD") Then oEntidadeInfo.DataAlt_PD = DataAlt_PD
             ' Retencao_PD sits among the guarded columns but has no guard, so it is read the same
             ' way as the required columns above. The same holds for Salario_PD, VerbaIrrfPlr_PD
             ' and InicioValidade_PD further down.
             oEntidadeInfo.Retencao_PD = Retencao_PD
-            If IsColumnNull("CodTv_PD") Then SetColumnNull("CodTv_PD") Else oEntidadeInfo.CodTv_PD = CodTv_PD
-            If IsColumnNull("CodPesFav_PD") Then SetColumnNull("CodPesFav_PD") Else oEntidadeInfo.CodPesFav_PD = CodPesFav_PD
-            If IsColumnNull("ChequeNominal_PD") Then SetColumnNull("ChequeNominal_PD") Else oEntidadeInfo.ChequeNominal_PD = ChequeNominal_PD
-            If IsColumnNull("DiasTrab_PD") Then SetColumnNull("DiasTrab_PD") Else oEntidadeInfo.DiasTrab_PD = DiasTrab_PD
-            If IsColumnNull("CodEventoRes_PD") Then SetColumnNull("CodEventoRes_PD") Else oEntidadeInfo.CodEventoRes_PD = CodEventoRes_PD
-            If IsColumnNull("CodEventoPonto_PD") Then SetColumnNull("CodEventoPonto_PD") Else oEntidadeInfo.CodEventoPonto_PD = CodEventoPonto_PD
-            If IsColumnNull("Anexos_PD") Then SetColumnNull("Anexos_PD") Else oEntidadeInfo.Anexos_PD = Anexos_PD
+            If Not IsColumnNull("CodTv_PD") Then oEntidadeInfo.CodTv_PD = CodTv_PD
+            If Not IsColumnNull("CodPesFav_PD") Then oEntidadeInfo.CodPesFav_PD = CodPesFav_PD
+            If Not IsColumnNull("ChequeNominal_PD") Then oEntidadeInfo.ChequeNominal_PD = ChequeNominal_PD
+            If Not IsColumnNull("DiasTrab_PD") Then oEntidadeInfo.DiasTrab_PD = DiasTrab_PD
+            If Not IsColumnNull("CodEventoRes_PD") Then oEntidadeInfo.CodEventoRes_PD = CodEventoRes_PD
+            If Not IsColumnNull("CodEventoPonto_PD") Then oEntidadeInfo.CodEventoPonto_PD = CodEventoPonto_PD
+            If Not IsColumnNull("Anexos_PD") Then oEntidadeInfo.Anexos_PD = Anexos_PD
             oEntidadeInfo.Salario_PD = Salario_PD
-            If IsColumnNull("Natureza_PD") Then SetColumnNull("Natureza_PD") Else oEntidadeInfo.Natureza_PD = Natureza_PD
-            If IsColumnNull("NumProcINSS_PD") Then SetColumnNull("NumProcINSS_PD") Else oEntidadeInfo.NumProcINSS_PD = NumProcINSS_PD
-            If IsColumnNull("NumProcIRRF_PD") Then SetColumnNull("NumProcIRRF_PD") Else oEntidadeInfo.NumProcIRRF_PD = NumProcIRRF_PD
-            If IsColumnNull("NumProcFGTS_PD") Then SetColumnNull("NumProcFGTS_PD") Else oEntidadeInfo.NumProcFGTS_PD = NumProcFGTS_PD
+            If Not IsColumnNull("Natureza_PD") Then oEntidadeInfo.Natureza_PD = Natureza_PD
+            If Not IsColumnNull("NumProcINSS_PD") Then oEntidadeInfo.NumProcINSS_PD = NumProcINSS_PD
+            If Not IsColumnNull("NumProcIRRF_PD") Then oEntidadeInfo.NumProcIRRF_PD = NumProcIRRF_PD
+            If Not IsColumnNull("NumProcFGTS_PD") Then oEntidadeInfo.NumProcFGTS_PD = NumProcFGTS_PD
             oEntidadeInfo.VerbaIrrfPlr_PD = VerbaIrrfPlr_PD
-            If IsColumnNull("DiasHoras_PD") Then SetColumnNull("DiasHoras_PD") Else oEntidadeInfo.DiasHoras_PD = DiasHoras_PD
-            If IsColumnNull("CodIncINSS_PD") Then SetColumnNull("CodIncINSS_PD") Else oEntidadeInfo.CodIncINSS_PD = CodIncINSS_PD
-            If IsColumnNull("CodIncIRRF_PD") Then SetColumnNull("CodIncIRRF_PD") Else oEntidadeInfo.CodIncIRRF_PD = CodIncIRRF_PD
-            If IsColumnNull("CodIncFGTS_PD") Then SetColumnNull("CodIncFGTS_PD") Else oEntidadeInfo.CodIncFGTS_PD = CodIncFGTS_PD
-            If IsColumnNull("ExtensaoDecisao_PD") Then SetColumnNull("ExtensaoDecisao_PD") Else oEntidadeInfo.ExtensaoDecisao_PD = ExtensaoDecisao_PD
+            If Not IsColumnNull("DiasHoras_PD") Then oEntidadeInfo.DiasHoras_PD = DiasHoras_PD
+            If Not IsColumnNull("CodIncINSS_PD") Then oEntidadeInfo.CodIncINSS_PD = CodIncINSS_PD
+            If Not IsColumnNull("CodIncIRRF_PD") Then oEntidadeInfo.CodIncIRRF_PD = CodIncIRRF_PD
+            If Not IsColumnNull("CodIncFGTS_PD") Then oEntidadeInfo.CodIncFGTS_PD = CodIncFGTS_PD
+            If Not IsColumnNull("ExtensaoDecisao_PD") Then oEntidadeInfo.ExtensaoDecisao_PD = ExtensaoDecisao_PD
             oEntidadeInfo.InicioValidade_PD = InicioValidade_PD
-            If IsColumnNull("TerminoValidade_PD") Then SetColumnNull("TerminoValidade_PD") Else oEntidadeInfo.TerminoValidade_PD = TerminoValidade_PD
-            If IsColumnNull("DiasTrabDescFolha_PD") Then SetColumnNull("DiasTrabDescFolha_PD") Else oEntidadeInfo.DiasTrabDescFolha_PD = DiasTrabDescFolha_PD
-            If IsColumnNull("DiasTrabDescAdiant_PD") Then SetColumnNull("DiasTrabDescAdiant_PD") Else oEntidadeInfo.DiasTrabDescAdiant_PD = DiasTrabDescAdiant_PD
-            If IsColumnNull("DiasTrabDescRescisao_PD") Then SetColumnNull("DiasTrabDescRescisao_PD") Else oEntidadeInfo.DiasTrabDescRescisao_PD = DiasTrabDescRescisao_PD
-            If IsColumnNull("CapEstorno_PD") Then SetColumnNull("CapEstorno_PD") Else oEntidadeInfo.CapEstorno_PD = CapEstorno_PD
-            If IsColumnNull("Observacao_PD") Then SetColumnNull("Observacao_PD") Else oEntidadeInfo.Observacao_PD = Observacao_PD
-            If IsColumnNull("Alocacao_PD") Then SetColumnNull("Alocacao_PD") Else oEntidadeInfo.Alocacao_PD = Alocacao_PD
-            If IsColumnNull("AlocacaoDiasTrabDesc_PD") Then SetColumnNull("AlocacaoDiasTrabDesc_PD") Else oEntidadeInfo.AlocacaoDiasTrabDesc_PD = AlocacaoDiasTrabDesc_PD
-            If IsColumnNull("IncImp_PD") Then SetColumnNull("IncImp_PD") Else oEntidadeInfo.IncImp_PD = IncImp_PD
+            If Not IsColumnNull("TerminoValidade_PD") Then oEntidadeInfo.TerminoValidade_PD = TerminoValidade_PD
+            If Not IsColumnNull("DiasTrabDescFolha_PD") Then oEntidadeInfo.DiasTrabDescFolha_PD = DiasTrabDescFolha_PD
+            If Not IsColumnNull("DiasTrabDescAdiant_PD") Then oEntidadeInfo.DiasTrabDescAdiant_PD = DiasTrabDescAdiant_PD
+            If Not IsColumnNull("DiasTrabDescRescisao_PD") Then oEntidadeInfo.DiasTrabDescRescisao_PD = DiasTrabDescRescisao_PD
+            If Not IsColumnNull("CapEstorno_PD") Then oEntidadeInfo.CapEstorno_PD = CapEstorno_PD
+            If Not IsColumnNull("Observacao_PD") Then oEntidadeInfo.Observacao_PD = Observacao_PD
+            If Not IsColumnNull("Alocacao_PD") Then oEntidadeInfo.Alocacao_PD = Alocacao_PD
+            If Not IsColumnNull("AlocacaoDiasTrabDesc_PD") Then oEntidadeInfo.AlocacaoDiasTrabDesc_PD = AlocacaoDiasTrabDesc_PD
+            If Not IsColumnNull("IncImp_PD") Then oEntidadeInfo.IncImp_PD = IncImp_PD
 
         End If
         Return oEntidadeInfo
@@ -719,9 +718,9 @@ Partial Public MustInherit Class _ProvDesc
         ''' ProvDescColumnNames is marked ComClass. As a result, COM
         ''' clients see the interface that ComClass builds from these public members. The properties are instance members, so a COM
         ''' client has to create an instance before reading them. Each property returns its own name
-        ''' as text, and these are the same literals GetInfoData passes to IsColumnNull and
-        ''' SetColumnNull. A renamed column therefore needs both places changed, and renaming a
-        ''' property also renames the member that COM callers bind to by name.
+        ''' as text, and these are the same literals GetInfoData passes to IsColumnNull. A renamed
+        ''' column therefore needs both places changed, and renaming a property also renames the
+        ''' member that COM callers bind to by name.
         ''' </summary>
         Public ReadOnly Property CodProvDesc_PD() As String
             Get

@@ -771,21 +771,15 @@ Public MustInherit Class _ProvDescAdiantQuinz
 			objProvDescAdiantQuinzInfo.Qtde_PdAdQ   = Me.Qtde_PdAdQ
 			' For the nullable columns DataPagto, NumProc and CodESocial, the info field is
 			' assigned only when the column is not null. Otherwise it keeps its default.
-			If Me.IsColumnNull("DataPagto_PdAdQ") Then
-				Call Me.SetColumnNull("DataPagto_PdAdQ")
-			Else
+			If Not Me.IsColumnNull("DataPagto_PdAdQ") Then
 				objProvDescAdiantQuinzInfo.DataPagto_PdAdQ = Me.DataPagto_PdAdQ
 			End If
 			objProvDescAdiantQuinzInfo.Retencao_PdAdQ   = Me.Retencao_PdAdQ
 			objProvDescAdiantQuinzInfo.Cap_PdAdQ   = Me.Cap_PdAdQ
-			If Me.IsColumnNull("NumProc_PdAdQ") Then
-				Call Me.SetColumnNull("NumProc_PdAdQ")
-			Else
+			If Not Me.IsColumnNull("NumProc_PdAdQ") Then
 				objProvDescAdiantQuinzInfo.NumProc_PdAdQ = Me.NumProc_PdAdQ
 			End If
-			If Me.IsColumnNull("CodESocial_PdAdQ") Then
-				Call Me.SetColumnNull("CodESocial_PdAdQ")
-			Else
+			If Not Me.IsColumnNull("CodESocial_PdAdQ") Then
 				objProvDescAdiantQuinzInfo.CodESocial_PdAdQ = Me.CodESocial_PdAdQ
 			End If
 

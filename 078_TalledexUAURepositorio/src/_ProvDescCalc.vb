@@ -1204,63 +1204,40 @@ Public Function GetInfoData() As ProvDescCalcInfo
         objProvDescCalcInfo.DataFolha_PDC = Me.DataFolha_PDC
         objProvDescCalcInfo.CodProvDesc_PDC = Me.CodProvDesc_PDC
 					
-        ' For a NULL column the info field keeps its initial value. The SetColumnNull call acts on
-        ' this entity's row, not on the info object.
-        If Me.IsColumnNull(ColumnNames.CredDeb_PDC) then
-			Me.SetColumnNull(ColumnNames.CredDeb_PDC)
-		Else
+        ' For a NULL column the info field keeps its initial value.
+        If Not Me.IsColumnNull(ColumnNames.CredDeb_PDC) Then
 			objProvDescCalcInfo.CredDeb_PDC = Me.CredDeb_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.Valor_PDC) then
-			Me.SetColumnNull(ColumnNames.Valor_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.Valor_PDC) Then
 			objProvDescCalcInfo.Valor_PDC = Me.Valor_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.Qtde_PDC) then
-			Me.SetColumnNull(ColumnNames.Qtde_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.Qtde_PDC) Then
 			objProvDescCalcInfo.Qtde_PDC = Me.Qtde_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.DataPgto_PDC) then
-			Me.SetColumnNull(ColumnNames.DataPgto_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.DataPgto_PDC) Then
 			objProvDescCalcInfo.DataPgto_PDC = Me.DataPgto_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.TipoCalc_PDC) then
-			Me.SetColumnNull(ColumnNames.TipoCalc_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.TipoCalc_PDC) Then
 			objProvDescCalcInfo.TipoCalc_PDC = Me.TipoCalc_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.UsrCad_PDC) then
-			Me.SetColumnNull(ColumnNames.UsrCad_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.UsrCad_PDC) Then
 			objProvDescCalcInfo.UsrCad_PDC = Me.UsrCad_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.DataCad_PDC) then
-			Me.SetColumnNull(ColumnNames.DataCad_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.DataCad_PDC) Then
 			objProvDescCalcInfo.DataCad_PDC = Me.DataCad_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.Cap_PDC) then
-			Me.SetColumnNull(ColumnNames.Cap_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.Cap_PDC) Then
 			objProvDescCalcInfo.Cap_PDC = Me.Cap_PDC
 		End If
         ' Retencao_PDC is copied without a null check, as in the AddNew overload.
         objProvDescCalcInfo.Retencao_PDC = Me.Retencao_PDC
-        If Me.IsColumnNull(ColumnNames.NumProc_PDC) then
-			Me.SetColumnNull(ColumnNames.NumProc_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.NumProc_PDC) Then
 			objProvDescCalcInfo.NumProc_PDC = Me.NumProc_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.CodESocial_PDC) then
-			Me.SetColumnNull(ColumnNames.CodESocial_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.CodESocial_PDC) Then
 			objProvDescCalcInfo.CodESocial_PDC = Me.CodESocial_PDC
 		End If
-        If Me.IsColumnNull(ColumnNames.ValorIntegral_PDC) then
-			Me.SetColumnNull(ColumnNames.ValorIntegral_PDC)
-		Else
+        If Not Me.IsColumnNull(ColumnNames.ValorIntegral_PDC) Then
 			objProvDescCalcInfo.ValorIntegral_PDC = Me.ValorIntegral_PDC
 		End If
 

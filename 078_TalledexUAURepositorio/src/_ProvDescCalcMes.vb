@@ -2399,71 +2399,49 @@ Public MustInherit Class _ProvDescCalcMes
 			_ProvDescCalcMesInfo.CodProvDesc_PDCM = Me.CodProvDesc_PDCM
 			' Null columns are not copied, so the info object keeps its own default for that
 			' column.
-			If Me.IsColumnNull("CredDeb_PDCM") Then
-				Me.SetColumnNull("CredDeb_PDCM")
-			else		
+			If Not Me.IsColumnNull("CredDeb_PDCM") Then
 				_ProvDescCalcMesInfo.CredDeb_PDCM = Me.CredDeb_PDCM
 			End If
 			 
-			If Me.IsColumnNull("Valor_PDCM") Then
-				Me.SetColumnNull("Valor_PDCM")
-			else		
+			If Not Me.IsColumnNull("Valor_PDCM") Then
 				_ProvDescCalcMesInfo.Valor_PDCM = Me.Valor_PDCM
 			End If
 			 
-			If Me.IsColumnNull("Qtde_PDCM") Then
-				Me.SetColumnNull("Qtde_PDCM")
-			else		
+			If Not Me.IsColumnNull("Qtde_PDCM") Then
 				_ProvDescCalcMesInfo.Qtde_PDCM = Me.Qtde_PDCM
 			End If
 			 
-			If Me.IsColumnNull("DataPgto_PDCM") Then
-				Me.SetColumnNull("DataPgto_PDCM")
-			else		
+			If Not Me.IsColumnNull("DataPgto_PDCM") Then
 				_ProvDescCalcMesInfo.DataPgto_PDCM = Me.DataPgto_PDCM
 			End If
 			 
-			If Me.IsColumnNull("TipoCalc_PDCM") Then
-				Me.SetColumnNull("TipoCalc_PDCM")
-			else		
+			If Not Me.IsColumnNull("TipoCalc_PDCM") Then
 				_ProvDescCalcMesInfo.TipoCalc_PDCM = Me.TipoCalc_PDCM
 			End If
 			 
-			If Me.IsColumnNull("UsrCad_PDCM") Then
-				Me.SetColumnNull("UsrCad_PDCM")
-			else		
+			If Not Me.IsColumnNull("UsrCad_PDCM") Then
 				_ProvDescCalcMesInfo.UsrCad_PDCM = Me.UsrCad_PDCM
 			End If
 			 
-			If Me.IsColumnNull("DataCad_PDCM") Then
-				Me.SetColumnNull("DataCad_PDCM")
-			else		
+			If Not Me.IsColumnNull("DataCad_PDCM") Then
 				_ProvDescCalcMesInfo.DataCad_PDCM = Me.DataCad_PDCM
 			End If
 			 
-			If Me.IsColumnNull("Cap_PDCM") Then
-				Me.SetColumnNull("Cap_PDCM")
-			else		
+			If Not Me.IsColumnNull("Cap_PDCM") Then
 				_ProvDescCalcMesInfo.Cap_PDCM = Me.Cap_PDCM
 			End If
 			 
 			' Retencao_PDCM is copied without a null check, matching AddNew.
 			_ProvDescCalcMesInfo.Retencao_PDCM = Me.Retencao_PDCM
-			If Me.IsColumnNull("NumProc_PDCM") Then
-				Me.SetColumnNull("NumProc_PDCM")
-			else		
+			If Not Me.IsColumnNull("NumProc_PDCM") Then
 				_ProvDescCalcMesInfo.NumProc_PDCM = Me.NumProc_PDCM
 			End If
 			 
-			If Me.IsColumnNull("CodESocial_PDCM") Then
-				Me.SetColumnNull("CodESocial_PDCM")
-			else		
+			If Not Me.IsColumnNull("CodESocial_PDCM") Then
 				_ProvDescCalcMesInfo.CodESocial_PDCM = Me.CodESocial_PDCM
 			End If
 			 
-			If Me.IsColumnNull("ValorIntegral_PDCM") Then
-				Me.SetColumnNull("ValorIntegral_PDCM")
-			else		
+			If Not Me.IsColumnNull("ValorIntegral_PDCM") Then
 				_ProvDescCalcMesInfo.ValorIntegral_PDCM = Me.ValorIntegral_PDCM
 			End If
 			 

@@ -192,25 +192,17 @@ Partial Public Class _ProvDescDTer
             objProvDescDTerInfoData.Qtde_PDDTer = Qtde_PDDTer
 
 
-            If Me.IsColumnNull("DataPgto_PDDTer") Then
-                Me.SetColumnNull("DataPgto_PDDTer")
-            Else
+            If Not Me.IsColumnNull("DataPgto_PDDTer") Then
                 objProvDescDTerInfoData.DataPgto_PDDTer = DataPgto_PDDTer
             End If
-            If Me.IsColumnNull("Cap_PDDTer") Then
-                Me.SetColumnNull("Cap_PDDTer")
-            Else
+            If Not Me.IsColumnNull("Cap_PDDTer") Then
                 objProvDescDTerInfoData.Cap_PDDTer = Cap_PDDTer
             End If
             objProvDescDTerInfoData.Retencao_PDDTer = Retencao_PDDTer
-            If Me.IsColumnNull("NumProc_PDDTer") Then
-                Me.SetColumnNull("NumProc_PDDTer")
-            Else
+            If Not Me.IsColumnNull("NumProc_PDDTer") Then
                 objProvDescDTerInfoData.NumProc_PDDTer = NumProc_PDDTer
             End If
-            If Me.IsColumnNull("CodESocial_PDDTer") Then
-                Me.SetColumnNull("CodESocial_PDDTer")
-            Else
+            If Not Me.IsColumnNull("CodESocial_PDDTer") Then
                 objProvDescDTerInfoData.CodESocial_PDDTer = CodESocial_PDDTer
             End If
         End If

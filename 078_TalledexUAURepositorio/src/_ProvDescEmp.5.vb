@@ -404,161 +404,101 @@ Partial Public MustInherit Class _ProvDescEmp
             objProvDescEmpInfo.DataCad_PDEmp = DataCad_PDEmp
 
             'Campos que podem conter valor NULO
-            If MyBase.IsColumnNull("CodEntidade_PDEmp") Then
-                ' When the column is null, the info field is not assigned and keeps its default
-                ' value.
-                MyBase.SetColumnNull("CodEntidade_PDEmp")
-            Else
+            ' When the column is null, the info field is not assigned and keeps its default
+            ' value.
+            If Not MyBase.IsColumnNull("CodEntidade_PDEmp") Then
                 objProvDescEmpInfo.CodEntidade_PDEmp = CodEntidade_PDEmp
             End If
-            If MyBase.IsColumnNull("Cap_PDEmp") Then
-                MyBase.SetColumnNull("Cap_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("Cap_PDEmp") Then
                 objProvDescEmpInfo.Cap_PDEmp = Cap_PDEmp
             End If
-            If MyBase.IsColumnNull("UsrAlt_PDEmp") Then
-                MyBase.SetColumnNull("UsrAlt_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("UsrAlt_PDEmp") Then
                 objProvDescEmpInfo.UsrAlt_PDEmp = UsrAlt_PDEmp
             End If
-            If MyBase.IsColumnNull("DataAlt_PDEmp") Then
-                MyBase.SetColumnNull("DataAlt_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("DataAlt_PDEmp") Then
                 objProvDescEmpInfo.DataAlt_PDEmp = DataAlt_PDEmp
             End If
             ' Retencao_PDEmp, Salario_PDEmp and VerbaIrrfPlr_PDEmp are read without a null check,
             ' unlike the columns around them.
             objProvDescEmpInfo.Retencao_PDEmp = Retencao_PDEmp
-            If MyBase.IsColumnNull("CodTv_PDEmp") Then
-                MyBase.SetColumnNull("CodTv_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodTv_PDEmp") Then
                 objProvDescEmpInfo.CodTv_PDEmp = CodTv_PDEmp
             End If
-            If MyBase.IsColumnNull("CodPesFav_PDEmp") Then
-                MyBase.SetColumnNull("CodPesFav_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodPesFav_PDEmp") Then
                 objProvDescEmpInfo.CodPesFav_PDEmp = CodPesFav_PDEmp
             End If
-            If MyBase.IsColumnNull("ChequeNominal_PDEmp") Then
-                MyBase.SetColumnNull("ChequeNominal_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("ChequeNominal_PDEmp") Then
                 objProvDescEmpInfo.ChequeNominal_PDEmp = ChequeNominal_PDEmp
             End If
-            If MyBase.IsColumnNull("DiasTrab_PDEmp") Then
-                MyBase.SetColumnNull("DiasTrab_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("DiasTrab_PDEmp") Then
                 objProvDescEmpInfo.DiasTrab_PDEmp = DiasTrab_PDEmp
             End If
-            If MyBase.IsColumnNull("CodEventoRes_PDEmp") Then
-                MyBase.SetColumnNull("CodEventoRes_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodEventoRes_PDEmp") Then
                 objProvDescEmpInfo.CodEventoRes_PDEmp = CodEventoRes_PDEmp
             End If
-            If MyBase.IsColumnNull("CodEventoPonto_PDEmp") Then
-                MyBase.SetColumnNull("CodEventoPonto_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodEventoPonto_PDEmp") Then
                 objProvDescEmpInfo.CodEventoPonto_PDEmp = CodEventoPonto_PDEmp
             End If
             objProvDescEmpInfo.Salario_PDEmp = Salario_PDEmp
-            If MyBase.IsColumnNull("Anexos_PDEmp") Then
-                MyBase.SetColumnNull("Anexos_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_PDEmp") Then
                 objProvDescEmpInfo.Anexos_PDEmp = Anexos_PDEmp
             End If
-            If MyBase.IsColumnNull("NumProcINSS_PDEmp") Then
-                MyBase.SetColumnNull("NumProcINSS_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("NumProcINSS_PDEmp") Then
                 objProvDescEmpInfo.NumProcINSS_PDEmp = NumProcINSS_PDEmp
             End If
-            If MyBase.IsColumnNull("NumProcIRRF_PDEmp") Then
-                MyBase.SetColumnNull("NumProcIRRF_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("NumProcIRRF_PDEmp") Then
                 objProvDescEmpInfo.NumProcIRRF_PDEmp = NumProcIRRF_PDEmp
             End If
-            If MyBase.IsColumnNull("NumProcFGTS_PDEmp") Then
-                MyBase.SetColumnNull("NumProcFGTS_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("NumProcFGTS_PDEmp") Then
                 objProvDescEmpInfo.NumProcFGTS_PDEmp = NumProcFGTS_PDEmp
             End If
             objProvDescEmpInfo.VerbaIrrfPlr_PDEmp = VerbaIrrfPlr_PDEmp
-            If MyBase.IsColumnNull("DiasHoras_PDEmp") Then
-                MyBase.SetColumnNull("DiasHoras_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("DiasHoras_PDEmp") Then
                 objProvDescEmpInfo.DiasHoras_PDEmp = DiasHoras_PDEmp
             End If
-            If MyBase.IsColumnNull("CodIncINSS_PDEmp") Then
-                MyBase.SetColumnNull("CodIncINSS_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodIncINSS_PDEmp") Then
                 objProvDescEmpInfo.CodIncINSS_PDEmp = CodIncINSS_PDEmp
             End If
-            If MyBase.IsColumnNull("CodIncIRRF_PDEmp") Then
-                MyBase.SetColumnNull("CodIncIRRF_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodIncIRRF_PDEmp") Then
                 objProvDescEmpInfo.CodIncIRRF_PDEmp = CodIncIRRF_PDEmp
             End If
-            If MyBase.IsColumnNull("CodIncFGTS_PDEmp") Then
-                MyBase.SetColumnNull("CodIncFGTS_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CodIncFGTS_PDEmp") Then
                 objProvDescEmpInfo.CodIncFGTS_PDEmp = CodIncFGTS_PDEmp
             End If
-            If MyBase.IsColumnNull("ExtensaoDecisao_PDEmp") Then
-                MyBase.SetColumnNull("ExtensaoDecisao_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("ExtensaoDecisao_PDEmp") Then
                 objProvDescEmpInfo.ExtensaoDecisao_PDEmp = ExtensaoDecisao_PDEmp
             End If
-            If MyBase.IsColumnNull("InicioValidade_PDEmp") Then
-                MyBase.SetColumnNull("InicioValidade_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("InicioValidade_PDEmp") Then
                 objProvDescEmpInfo.InicioValidade_PDEmp = InicioValidade_PDEmp
             End If
-            If MyBase.IsColumnNull("TerminoValidade_PDEmp") Then
-                MyBase.SetColumnNull("TerminoValidade_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("TerminoValidade_PDEmp") Then
                 objProvDescEmpInfo.TerminoValidade_PDEmp = TerminoValidade_PDEmp
             End If
-            If MyBase.IsColumnNull("DiasTrabDescFolha_PDEmp") Then
-                MyBase.SetColumnNull("DiasTrabDescFolha_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("DiasTrabDescFolha_PDEmp") Then
                 objProvDescEmpInfo.DiasTrabDescFolha_PDEmp = DiasTrabDescFolha_PDEmp
             End If
-            If MyBase.IsColumnNull("DiasTrabDescAdiant_PDEmp") Then
-                MyBase.SetColumnNull("DiasTrabDescAdiant_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("DiasTrabDescAdiant_PDEmp") Then
                 objProvDescEmpInfo.DiasTrabDescAdiant_PDEmp = DiasTrabDescAdiant_PDEmp
             End If
-            If MyBase.IsColumnNull("DiasTrabDescRescisao_PDEmp") Then
-                MyBase.SetColumnNull("DiasTrabDescRescisao_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("DiasTrabDescRescisao_PDEmp") Then
                 objProvDescEmpInfo.DiasTrabDescRescisao_PDEmp = DiasTrabDescRescisao_PDEmp
             End If
-            If MyBase.IsColumnNull("CapEstorno_PDEmp") Then
-                MyBase.SetColumnNull("CapEstorno_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("CapEstorno_PDEmp") Then
                 objProvDescEmpInfo.CapEstorno_PDEmp = CapEstorno_PDEmp
             End If
-            If MyBase.IsColumnNull("Observacao_PDEmp") Then
-                MyBase.SetColumnNull("Observacao_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_PDEmp") Then
                 objProvDescEmpInfo.Observacao_PDEmp = Observacao_PDEmp
             End If
-            If MyBase.IsColumnNull("Natureza_PDEmp") Then
-                MyBase.SetColumnNull("Natureza_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("Natureza_PDEmp") Then
                 objProvDescEmpInfo.Natureza_PDEmp = Natureza_PDEmp
             End If
-            If MyBase.IsColumnNull("Alocacao_PDEmp") Then
-                MyBase.SetColumnNull("Alocacao_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("Alocacao_PDEmp") Then
                 objProvDescEmpInfo.Alocacao_PDEmp = Alocacao_PDEmp
             End If
-            If MyBase.IsColumnNull("AlocacaoDiasTrabDesc_PDEmp") Then
-                MyBase.SetColumnNull("AlocacaoDiasTrabDesc_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("AlocacaoDiasTrabDesc_PDEmp") Then
                 objProvDescEmpInfo.AlocacaoDiasTrabDesc_PDEmp = AlocacaoDiasTrabDesc_PDEmp
             End If
-            If MyBase.IsColumnNull("IncImp_PDEmp") Then
-                MyBase.SetColumnNull("IncImp_PDEmp")
-            Else
+            If Not MyBase.IsColumnNull("IncImp_PDEmp") Then
                 objProvDescEmpInfo.IncImp_PDEmp = IncImp_PDEmp
             End If
 

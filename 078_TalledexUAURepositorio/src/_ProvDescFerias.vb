@@ -2217,21 +2217,15 @@ Public MustInherit Class _ProvDescFerias
             objProvDescFeriasInfo.Qtde_PDFer = Me.Qtde_PDFer
             ' The value of a null column is not copied, so the info object keeps its own value for
             ' that field. The same holds for NumProc_PDFer and CodESocial_PDFer.
-            If (IsColumnNull("DataPgto_PDFer") = True) Then
-                SetColumnNull("DataPgto_PDFer")
-            Else
+            If Not IsColumnNull("DataPgto_PDFer") Then
                 objProvDescFeriasInfo.DataPgto_PDFer = Me.DataPgto_PDFer
             End If
             objProvDescFeriasInfo.Retencao_PDFer = Me.Retencao_PDFer
             objProvDescFeriasInfo.Cap_PDFer = Me.Cap_PDFer
-            If (IsColumnNull("NumProc_PDFer") = True) Then
-                SetColumnNull("NumProc_PDFer")
-            Else
+            If Not IsColumnNull("NumProc_PDFer") Then
                 objProvDescFeriasInfo.NumProc_PDFer = Me.NumProc_PDFer
             End If
-            If (IsColumnNull("CodESocial_PDFer") = True) Then
-                SetColumnNull("CodESocial_PDFer")
-            Else
+            If Not IsColumnNull("CodESocial_PDFer") Then
                 objProvDescFeriasInfo.CodESocial_PDFer = Me.CodESocial_PDFer
             End If
         End If

@@ -409,162 +409,101 @@ Partial Public MustInherit Class _ProvDescFunc
             objProvDescFuncInfo.UsrCad_PDFunc = Me.UsrCad_PDFunc
             objProvDescFuncInfo.DataCad_PDFunc = Me.DataCad_PDFunc
             ' For a null column the property is not read, and the object's field keeps the state a
-            ' new ProvDescFuncInfo has. The SetColumnNull call acts on the row, not on the
-            ' returned object.
-            If Me.IsColumnNull("CodEntidade_PDFunc") Then
-                Me.SetColumnNull("CodEntidade_PDFunc")
-            Else
+            ' new ProvDescFuncInfo has.
+            If Not Me.IsColumnNull("CodEntidade_PDFunc") Then
                 objProvDescFuncInfo.CodEntidade_PDFunc = Me.CodEntidade_PDFunc
             End If
-            If Me.IsColumnNull("Cap_PDFunc") Then
-                Me.SetColumnNull("Cap_PDFunc")
-            Else
+            If Not Me.IsColumnNull("Cap_PDFunc") Then
                 objProvDescFuncInfo.Cap_PDFunc = Me.Cap_PDFunc
             End If
-            If Me.IsColumnNull("UsrAlt_PDFunc") Then
-                Me.SetColumnNull("UsrAlt_PDFunc")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_PDFunc") Then
                 objProvDescFuncInfo.UsrAlt_PDFunc = Me.UsrAlt_PDFunc
             End If
-            If Me.IsColumnNull("DataAlt_PDFunc") Then
-                Me.SetColumnNull("DataAlt_PDFunc")
-            Else
+            If Not Me.IsColumnNull("DataAlt_PDFunc") Then
                 objProvDescFuncInfo.DataAlt_PDFunc = Me.DataAlt_PDFunc
             End If
             objProvDescFuncInfo.Retencao_PDFunc = Me.Retencao_PDFunc
-            If Me.IsColumnNull("CodTv_PDFunc") Then
-                Me.SetColumnNull("CodTv_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodTv_PDFunc") Then
                 objProvDescFuncInfo.CodTv_PDFunc = Me.CodTv_PDFunc
             End If
-            If Me.IsColumnNull("CodPesFav_PDFunc") Then
-                Me.SetColumnNull("CodPesFav_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodPesFav_PDFunc") Then
                 objProvDescFuncInfo.CodPesFav_PDFunc = Me.CodPesFav_PDFunc
             End If
-            If Me.IsColumnNull("ChequeNominal_PDFunc") Then
-                Me.SetColumnNull("ChequeNominal_PDFunc")
-            Else
+            If Not Me.IsColumnNull("ChequeNominal_PDFunc") Then
                 objProvDescFuncInfo.ChequeNominal_PDFunc = Me.ChequeNominal_PDFunc
             End If
-            If Me.IsColumnNull("DiasTrab_PDFunc") Then
-                Me.SetColumnNull("DiasTrab_PDFunc")
-            Else
+            If Not Me.IsColumnNull("DiasTrab_PDFunc") Then
                 objProvDescFuncInfo.DiasTrab_PDFunc = Me.DiasTrab_PDFunc
             End If
-            If Me.IsColumnNull("CodEventoRes_PDFunc") Then
-                Me.SetColumnNull("CodEventoRes_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodEventoRes_PDFunc") Then
                 objProvDescFuncInfo.CodEventoRes_PDFunc = Me.CodEventoRes_PDFunc
             End If
-            If Me.IsColumnNull("Anexos_PDFunc") Then
-                Me.SetColumnNull("Anexos_PDFunc")
-            Else
+            If Not Me.IsColumnNull("Anexos_PDFunc") Then
                 objProvDescFuncInfo.Anexos_PDFunc = Me.Anexos_PDFunc
             End If
             objProvDescFuncInfo.Salario_PDFunc = Me.Salario_PDFunc
-            If Me.IsColumnNull("NumProcINSS_PDFunc") Then
-                Me.SetColumnNull("NumProcINSS_PDFunc")
-            Else
+            If Not Me.IsColumnNull("NumProcINSS_PDFunc") Then
                 objProvDescFuncInfo.NumProcINSS_PDFunc = Me.NumProcINSS_PDFunc
             End If
-            If Me.IsColumnNull("NumProcIRRF_PDFunc") Then
-                Me.SetColumnNull("NumProcIRRF_PDFunc")
-            Else
+            If Not Me.IsColumnNull("NumProcIRRF_PDFunc") Then
                 objProvDescFuncInfo.NumProcIRRF_PDFunc = Me.NumProcIRRF_PDFunc
             End If
-            If Me.IsColumnNull("NumProcFGTS_PDFunc") Then
-                Me.SetColumnNull("NumProcFGTS_PDFunc")
-            Else
+            If Not Me.IsColumnNull("NumProcFGTS_PDFunc") Then
                 objProvDescFuncInfo.NumProcFGTS_PDFunc = Me.NumProcFGTS_PDFunc
             End If
             objProvDescFuncInfo.VerbaIrrfPlr_PDFunc = Me.VerbaIrrfPlr_PDFunc
-            If Me.IsColumnNull("DiasHoras_PDFunc") Then
-                Me.SetColumnNull("DiasHoras_PDFunc")
-            Else
+            If Not Me.IsColumnNull("DiasHoras_PDFunc") Then
                 objProvDescFuncInfo.DiasHoras_PDFunc = Me.DiasHoras_PDFunc
             End If
-            If Me.IsColumnNull("CodIncINSS_PDFunc") Then
-                Me.SetColumnNull("CodIncINSS_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodIncINSS_PDFunc") Then
                 objProvDescFuncInfo.CodIncINSS_PDFunc = Me.CodIncINSS_PDFunc
             End If
-            If Me.IsColumnNull("CodIncIRRF_PDFunc") Then
-                Me.SetColumnNull("CodIncIRRF_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodIncIRRF_PDFunc") Then
                 objProvDescFuncInfo.CodIncIRRF_PDFunc = Me.CodIncIRRF_PDFunc
             End If
-            If Me.IsColumnNull("CodIncFGTS_PDFunc") Then
-                Me.SetColumnNull("CodIncFGTS_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodIncFGTS_PDFunc") Then
                 objProvDescFuncInfo.CodIncFGTS_PDFunc = Me.CodIncFGTS_PDFunc
             End If
-            If Me.IsColumnNull("ExtensaoDecisao_PDFunc") Then
-                Me.SetColumnNull("ExtensaoDecisao_PDFunc")
-            Else
+            If Not Me.IsColumnNull("ExtensaoDecisao_PDFunc") Then
                 objProvDescFuncInfo.ExtensaoDecisao_PDFunc = Me.ExtensaoDecisao_PDFunc
             End If
-            If Me.IsColumnNull("InicioValidade_PDFunc") Then
-                Me.SetColumnNull("InicioValidade_PDFunc")
-            Else
+            If Not Me.IsColumnNull("InicioValidade_PDFunc") Then
                 objProvDescFuncInfo.InicioValidade_PDFunc = Me.InicioValidade_PDFunc
             End If
-            If Me.IsColumnNull("TerminoValidade_PDFunc") Then
-                Me.SetColumnNull("TerminoValidade_PDFunc")
-            Else
+            If Not Me.IsColumnNull("TerminoValidade_PDFunc") Then
                 objProvDescFuncInfo.TerminoValidade_PDFunc = Me.TerminoValidade_PDFunc
             End If
-            If Me.IsColumnNull("DiasTrabDescFolha_PDFunc") Then
-                Me.SetColumnNull("DiasTrabDescFolha_PDFunc")
-            Else
+            If Not Me.IsColumnNull("DiasTrabDescFolha_PDFunc") Then
                 objProvDescFuncInfo.DiasTrabDescFolha_PDFunc = Me.DiasTrabDescFolha_PDFunc
             End If
-            If Me.IsColumnNull("DiasTrabDescAdiant_PDFunc") Then
-                Me.SetColumnNull("DiasTrabDescAdiant_PDFunc")
-            Else
+            If Not Me.IsColumnNull("DiasTrabDescAdiant_PDFunc") Then
                 objProvDescFuncInfo.DiasTrabDescAdiant_PDFunc = Me.DiasTrabDescAdiant_PDFunc
             End If
-            If Me.IsColumnNull("DiasTrabDescRescisao_PDFunc") Then
-                Me.SetColumnNull("DiasTrabDescRescisao_PDFunc")
-            Else
+            If Not Me.IsColumnNull("DiasTrabDescRescisao_PDFunc") Then
                 objProvDescFuncInfo.DiasTrabDescRescisao_PDFunc = Me.DiasTrabDescRescisao_PDFunc
             End If
-            If Me.IsColumnNull("CapEstorno_PDFunc") Then
-                Me.SetColumnNull("CapEstorno_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CapEstorno_PDFunc") Then
                 objProvDescFuncInfo.CapEstorno_PDFunc = Me.CapEstorno_PDFunc
             End If
-            If Me.IsColumnNull("Observacao_PDFunc") Then
-                Me.SetColumnNull("Observacao_PDFunc")
-            Else
+            If Not Me.IsColumnNull("Observacao_PDFunc") Then
                 objProvDescFuncInfo.Observacao_PDFunc = Me.Observacao_PDFunc
             End If
             ' CodEmp_PDFunc, a key field, is copied without a null check. So are the other two key
             ' fields at the top.
             objProvDescFuncInfo.CodEmp_PDFunc = Me.CodEmp_PDFunc
-            If Me.IsColumnNull("CodEventoPonto_PDFunc") Then
-                Me.SetColumnNull("CodEventoPonto_PDFunc")
-            Else
+            If Not Me.IsColumnNull("CodEventoPonto_PDFunc") Then
                 objProvDescFuncInfo.CodEventoPonto_PDFunc = Me.CodEventoPonto_PDFunc
             End If
-            If Me.IsColumnNull("Natureza_PDFunc") Then
-                Me.SetColumnNull("Natureza_PDFunc")
-            Else
+            If Not Me.IsColumnNull("Natureza_PDFunc") Then
                 objProvDescFuncInfo.Natureza_PDFunc = Me.Natureza_PDFunc
             End If
-            If Me.IsColumnNull("Alocacao_PDFunc") Then
-                Me.SetColumnNull("Alocacao_PDFunc")
-            Else
+            If Not Me.IsColumnNull("Alocacao_PDFunc") Then
                 objProvDescFuncInfo.Alocacao_PDFunc = Me.Alocacao_PDFunc
             End If
-            If Me.IsColumnNull("AlocacaoDiasTrabDesc_PDFunc") Then
-                Me.SetColumnNull("AlocacaoDiasTrabDesc_PDFunc")
-            Else
+            If Not Me.IsColumnNull("AlocacaoDiasTrabDesc_PDFunc") Then
                 objProvDescFuncInfo.AlocacaoDiasTrabDesc_PDFunc = Me.AlocacaoDiasTrabDesc_PDFunc
             End If
-            If Me.IsColumnNull("IncImp_PDFunc") Then
-                Me.SetColumnNull("IncImp_PDFunc")
-            Else
+            If Not Me.IsColumnNull("IncImp_PDFunc") Then
                 objProvDescFuncInfo.IncImp_PDFunc = Me.IncImp_PDFunc
             End If
         End If

@@ -237,30 +237,22 @@ Partial Public MustInherit Class _ProvDescRescisao
             objProvDescRescisaoInfo.Qtde_PdRes = Me.Qtde_PdRes
 
             ' For a NULL column, the info field is left at its default value.
-            If MyBase.IsColumnNull(ColumnNames.DataPgto_PdRes) Then
-                MyBase.SetColumnNull(ColumnNames.DataPgto_PdRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataPgto_PdRes) Then
                 objProvDescRescisaoInfo.DataPgto_PdRes = Me.DataPgto_PdRes
             End If
 
             objProvDescRescisaoInfo.Retencao_PdRes = Me.Retencao_PdRes
             objProvDescRescisaoInfo.Cap_PdRes = Me.Cap_PdRes
 
-            If MyBase.IsColumnNull(ColumnNames.NumProc_PdRes) Then
-                MyBase.SetColumnNull(ColumnNames.NumProc_PdRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumProc_PdRes) Then
                 objProvDescRescisaoInfo.NumProc_PdRes = Me.NumProc_PdRes
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.CapEstorno_PdRes) Then
-                MyBase.SetColumnNull(ColumnNames.CapEstorno_PdRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CapEstorno_PdRes) Then
                 objProvDescRescisaoInfo.CapEstorno_PdRes = Me.CapEstorno_PdRes
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.CodESocial_PDRes) Then
-                MyBase.SetColumnNull(ColumnNames.CodESocial_PDRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodESocial_PDRes) Then
                 objProvDescRescisaoInfo.CodESocial_PDRes = Me.CodESocial_PDRes
             End If
 

@@ -79,11 +79,8 @@ Partial Public MustInherit Class _Provisionamento
             objInfo.ValorInssMes_Prov = ValorInssMes_Prov
             ' ValorBaixaMes_Prov, EmpresaProc_Prov and ObraProc_Prov are the only columns
             ' checked for null here. When one is null, its info property keeps its default
-            ' value and the column is set to null again on the record. All other columns are
-            ' read directly.
-            If Me.IsColumnNull(ColumnNames.ValorBaixaMes_Prov) Then
-                Me.SetColumnNull(ColumnNames.ValorBaixaMes_Prov)
-            Else
+            ' value. All other columns are read directly.
+            If Not Me.IsColumnNull(ColumnNames.ValorBaixaMes_Prov) Then
                 objInfo.ValorBaixaMes_Prov = ValorBaixaMes_Prov
             End If
             objInfo.BaseRemuneracao_Prov = BaseRemuneracao_Prov
@@ -101,16 +98,12 @@ Partial Public MustInherit Class _Provisionamento
             objInfo.Num_Prov = Num_Prov
             ' Same null handling as ValorBaixaMes_Prov: the info property keeps its default
             ' when the column is null.
-            If Me.IsColumnNull(ColumnNames.EmpresaProc_Prov) Then
-                Me.SetColumnNull(ColumnNames.EmpresaProc_Prov)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaProc_Prov) Then
                 objInfo.EmpresaProc_Prov = EmpresaProc_Prov
             End If
             ' Same null handling as ValorBaixaMes_Prov: the info property keeps its default
             ' when the column is null.
-            If Me.IsColumnNull(ColumnNames.ObraProc_Prov) Then
-                Me.SetColumnNull(ColumnNames.ObraProc_Prov)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraProc_Prov) Then
                 objInfo.ObraProc_Prov = ObraProc_Prov
             End If
             objInfo.QtdeAvosUmTerco_Prov = QtdeAvosUmTerco_Prov
@@ -592,7 +585,7 @@ Partial Public MustInherit Class _Provisionamento
     ''' <summary>
     ''' Const values are copied into calling assemblies when they compile, so a changed name
     ''' here only takes effect in callers after they are rebuilt. GetInfoData passes these
-    ''' constants to IsColumnNull and SetColumnNull.
+    ''' constants to IsColumnNull.
     ''' </summary>
     <ComVisibleAttribute(False)> _
     Public Class ColumnNames

@@ -1596,9 +1596,7 @@ Public MustInherit Class _QuadroHorarioEmp
          objQuadroHorarioEmpInfo.DataInicio_QdHEmp = Me.DataInicio_QdHEmp
 		
         ' For the nullable columns, a null value leaves the matching info property at its default.
-        If MyBase.IsColumnNull("DataTermino_QdHEmp") Then
-            MyBase.SetColumnNull("DataTermino_QdHEmp")
-        Else
+        If Not MyBase.IsColumnNull("DataTermino_QdHEmp") Then
     			objQuadroHorarioEmpInfo.DataTermino_QdHEmp = Me.DataTermino_QdHEmp
         End If
 		
@@ -1606,15 +1604,11 @@ Public MustInherit Class _QuadroHorarioEmp
          objQuadroHorarioEmpInfo.DataCad_QdHEmp = Me.DataCad_QdHEmp
          objQuadroHorarioEmpInfo.UsrCad_QdHEmp = Me.UsrCad_QdHEmp
 		
-        If MyBase.IsColumnNull("DataAlt_QdHEmp") Then
-            MyBase.SetColumnNull("DataAlt_QdHEmp")
-        Else
+        If Not MyBase.IsColumnNull("DataAlt_QdHEmp") Then
     			objQuadroHorarioEmpInfo.DataAlt_QdHEmp = Me.DataAlt_QdHEmp
         End If
 		
-        If MyBase.IsColumnNull("UsrAlt_QdHEmp") Then
-            MyBase.SetColumnNull("UsrAlt_QdHEmp")
-        Else
+        If Not MyBase.IsColumnNull("UsrAlt_QdHEmp") Then
     			objQuadroHorarioEmpInfo.UsrAlt_QdHEmp = Me.UsrAlt_QdHEmp
         End If
 		 		 

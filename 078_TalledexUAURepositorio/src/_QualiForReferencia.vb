@@ -1687,76 +1687,47 @@ Public MustInherit Class _QualiForReferencia
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' The key is copied without a null check, unlike every other column.
 			objQualiForReferenciaInfo.Cod_QualiRef = Cod_QualiRef
-			' For a null column the info property keeps its default value, and SetColumnNull
-			' is applied to this entity's own column.
-			If IsColumnNull("CodPes_QualiRef") Then
-				SetColumnNull("CodPes_QualiRef")
-			Else
+			' For a null column the info property keeps its default value.
+			If Not IsColumnNull("CodPes_QualiRef") Then
 				objQualiForReferenciaInfo.CodPes_QualiRef = CodPes_QualiRef
 			End If
-			If IsColumnNull("CodQuali_QualiRef") Then
-				SetColumnNull("CodQuali_QualiRef")
-			Else
+			If Not IsColumnNull("CodQuali_QualiRef") Then
 				objQualiForReferenciaInfo.CodQuali_QualiRef = CodQuali_QualiRef
 			End If
-			If IsColumnNull("RazaoSocial_QualiRef") Then
-				SetColumnNull("RazaoSocial_QualiRef")
-			Else
+			If Not IsColumnNull("RazaoSocial_QualiRef") Then
 				objQualiForReferenciaInfo.RazaoSocial_QualiRef = RazaoSocial_QualiRef
 			End If
-			If IsColumnNull("Contatos_QualiRef") Then
-				SetColumnNull("Contatos_QualiRef")
-			Else
+			If Not IsColumnNull("Contatos_QualiRef") Then
 				objQualiForReferenciaInfo.Contatos_QualiRef = Contatos_QualiRef
 			End If
-			If IsColumnNull("Fones_QualiRef") Then
-				SetColumnNull("Fones_QualiRef")
-			Else
+			If Not IsColumnNull("Fones_QualiRef") Then
 				objQualiForReferenciaInfo.Fones_QualiRef = Fones_QualiRef
 			End If
-			If IsColumnNull("Obs_QualiRef") Then
-				SetColumnNull("Obs_QualiRef")
-			Else
+			If Not IsColumnNull("Obs_QualiRef") Then
 				objQualiForReferenciaInfo.Obs_QualiRef = Obs_QualiRef
 			End If
-			If IsColumnNull("Consultados_QualiRef") Then
-				SetColumnNull("Consultados_QualiRef")
-			Else
+			If Not IsColumnNull("Consultados_QualiRef") Then
 				objQualiForReferenciaInfo.Consultados_QualiRef = Consultados_QualiRef
 			End If
-			If IsColumnNull("Aprovados_QualiRef") Then
-				SetColumnNull("Aprovados_QualiRef")
-			Else
+			If Not IsColumnNull("Aprovados_QualiRef") Then
 				objQualiForReferenciaInfo.Aprovados_QualiRef = Aprovados_QualiRef
 			End If
-			If IsColumnNull("UsrCad_QualiRef") Then
-				SetColumnNull("UsrCad_QualiRef")
-			Else
+			If Not IsColumnNull("UsrCad_QualiRef") Then
 				objQualiForReferenciaInfo.UsrCad_QualiRef = UsrCad_QualiRef
 			End If
-			If IsColumnNull("DtCad_QualiRef") Then
-				SetColumnNull("DtCad_QualiRef")
-			Else
+			If Not IsColumnNull("DtCad_QualiRef") Then
 				objQualiForReferenciaInfo.DtCad_QualiRef = DtCad_QualiRef
 			End If
-			If IsColumnNull("UsrAlt_QualiRef") Then
-				SetColumnNull("UsrAlt_QualiRef")
-			Else
+			If Not IsColumnNull("UsrAlt_QualiRef") Then
 				objQualiForReferenciaInfo.UsrAlt_QualiRef = UsrAlt_QualiRef
 			End If
-			If IsColumnNull("DtAlt_QualiRef") Then
-				SetColumnNull("DtAlt_QualiRef")
-			Else
+			If Not IsColumnNull("DtAlt_QualiRef") Then
 				objQualiForReferenciaInfo.DtAlt_QualiRef = DtAlt_QualiRef
 			End If
-			If IsColumnNull("Emp_QualiRef") Then
-				SetColumnNull("Emp_QualiRef")
-			Else
+			If Not IsColumnNull("Emp_QualiRef") Then
 				objQualiForReferenciaInfo.Emp_QualiRef = Emp_QualiRef
 			End If
-			If IsColumnNull("Anexos_QualiREf") Then
-				SetColumnNull("Anexos_QualiREf")
-			Else
+			If Not IsColumnNull("Anexos_QualiREf") Then
 				objQualiForReferenciaInfo.Anexos_QualiREf = Anexos_QualiREf
 			End If
 

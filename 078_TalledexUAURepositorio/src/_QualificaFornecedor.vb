@@ -1930,45 +1930,31 @@ Public MustInherit Class _QualificaFornecedor
 
             ' A null column is not copied, so objInfo keeps its own default for that field.
             ' The three key fields above are always copied.
-            If MyBase.IsColumnNull(ColumnNames.NumQuest_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.NumQuest_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumQuest_Quali) Then
                 objInfo.NumQuest_Quali = Me.NumQuest_Quali
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Status_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.Status_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Status_Quali) Then
                 objInfo.Status_Quali = Me.Status_Quali
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DataQuali_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.DataQuali_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataQuali_Quali) Then
                 objInfo.DataQuali_Quali = Me.DataQuali_Quali
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.UsrQuali_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.UsrQuali_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrQuali_Quali) Then
                 objInfo.UsrQuali_Quali = Me.UsrQuali_Quali
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DataDesQuali_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.DataDesQuali_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataDesQuali_Quali) Then
                 objInfo.DataDesQuali_Quali = Me.DataDesQuali_Quali
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.UsrDesQuali_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.UsrDesQuali_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrDesQuali_Quali) Then
                 objInfo.UsrDesQuali_Quali = Me.UsrDesQuali_Quali
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Anexos_Quali) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_Quali)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_Quali) Then
                 objInfo.Anexos_Quali = Me.Anexos_Quali
             End If
 

@@ -1602,27 +1602,19 @@ Public MustInherit Class _QualificacaoRh
 			objQualificacaoRhInfo.Status_qRh	= Me.Status_qRh
 			' A NULL column leaves the matching info member unset; only non-NULL values are
 			' copied.
-			If (MyBase.IsColumnNull("Anexos_qRh")) Then
-				MyBase.SetColumnNull("Anexos_qRh")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_qRh") Then
 				objQualificacaoRhInfo.Anexos_qRh	= Me.Anexos_qRh
 			End If
 			objQualificacaoRhInfo.NomeArquivo_qRh	= Me.NomeArquivo_qRh
-			If (MyBase.IsColumnNull("LogErro_qRh")) Then
-				MyBase.SetColumnNull("LogErro_qRh")
-			Else
+			If Not MyBase.IsColumnNull("LogErro_qRh") Then
 				objQualificacaoRhInfo.LogErro_qRh	= Me.LogErro_qRh
 			End If
 			objQualificacaoRhInfo.DtGeracao_qRh	= Me.DtGeracao_qRh
 			objQualificacaoRhInfo.UsrGeracao_qRh	= Me.UsrGeracao_qRh
-			If (MyBase.IsColumnNull("DtRetorno_qRh")) Then
-				MyBase.SetColumnNull("DtRetorno_qRh")
-			Else
+			If Not MyBase.IsColumnNull("DtRetorno_qRh") Then
 				objQualificacaoRhInfo.DtRetorno_qRh	= Me.DtRetorno_qRh
 			End If
-			If (MyBase.IsColumnNull("UsrRetorno_qRh")) Then
-				MyBase.SetColumnNull("UsrRetorno_qRh")
-			Else
+			If Not MyBase.IsColumnNull("UsrRetorno_qRh") Then
 				objQualificacaoRhInfo.UsrRetorno_qRh	= Me.UsrRetorno_qRh
 			End If
 			Return objQualificacaoRhInfo

@@ -474,9 +474,7 @@ Public MustInherit Class _Questionario
             objQuestionarioInfo.UsrCad_Quest = Me.UsrCad_Quest
             objQuestionarioInfo.Identificador_Quest = Me.Identificador_Quest
             ' A null DataAplica_Quest leaves the returned object's value unset.
-            If Me.IsColumnNull("DataAplica_Quest") Then
-                MyBase.SetColumnNull("DataAplica_Quest")
-            Else
+            If Not Me.IsColumnNull("DataAplica_Quest") Then
                 objQuestionarioInfo.DataAplica_Quest = Me.DataAplica_Quest
             End If
         End If

@@ -235,23 +235,17 @@ Partial Public MustInherit Class _QuestionarioPocket
 			objQuestionarioPocketInfo.UsrCad_qtp = UsrCad_qtp
 
 			' Null optional columns are not copied, leaving the Info object's own value for them.
-			If Me.IsColumnNull("UsrResp_qtp") Then
-				Me.SetColumnNull("UsrResp_qtp")
-			Else
+			If Not Me.IsColumnNull("UsrResp_qtp") Then
 				objQuestionarioPocketInfo.UsrResp_qtp = UsrResp_qtp
 			End If
 
 			objQuestionarioPocketInfo.DataCad_qtp = DataCad_qtp
 
-			If Me.IsColumnNull("Obs_qtp") Then
-				Me.SetColumnNull("Obs_qtp")
-			Else
+			If Not Me.IsColumnNull("Obs_qtp") Then
 				objQuestionarioPocketInfo.Obs_qtp = Obs_qtp
 			End If
 
-			If Me.IsColumnNull("DataImportacao_qtp") Then
-				Me.SetColumnNull("DataImportacao_qtp")
-			Else
+			If Not Me.IsColumnNull("DataImportacao_qtp") Then
 				objQuestionarioPocketInfo.DataImportacao_qtp = DataImportacao_qtp
 			End If
 

@@ -444,9 +444,7 @@ Public MustInherit Class _Raca
 		If (Not (Me.DefaultView.EOF) AndAlso Not (Me.DefaultView.BOF)) Then
 			infoData.Codigo_Raca = Me.Codigo_Raca
 		
-			If (Me.IsColumnNull("Descricao_Raca")) Then
-				MyBase.SetColumnNull("Descricao_Raca")
-			Else
+			If Not Me.IsColumnNull("Descricao_Raca") Then
 				infoData.Descricao_Raca = Me.Descricao_Raca
 			End If
 			infoData.UsrAlt_Raca = Me.UsrAlt_Raca

@@ -2293,15 +2293,11 @@ Public MustInherit Class _RateioAdiantamento
         If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objRateioAdiantamentoInfo.Num_RatAdiant = Me.Num_RatAdiant
             
-            If (MyBase.IsColumnNull("Empresa_RatAdiant")) Then
-                MyBase.SetColumnNull("Empresa_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("Empresa_RatAdiant") Then
                 objRateioAdiantamentoInfo.Empresa_RatAdiant = Me.Empresa_RatAdiant
             End If
             
-            If (MyBase.IsColumnNull("Obra_RatAdiant")) Then
-                MyBase.SetColumnNull("Obra_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("Obra_RatAdiant") Then
                 objRateioAdiantamentoInfo.Obra_RatAdiant = Me.Obra_RatAdiant
             End If
             
@@ -2311,9 +2307,7 @@ Public MustInherit Class _RateioAdiantamento
             
             objRateioAdiantamentoInfo.TipoProcesso_RatAdiant = Me.TipoProcesso_RatAdiant
             
-            If (MyBase.IsColumnNull("NumProc_RatAdiant")) Then
-                MyBase.SetColumnNull("NumProc_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("NumProc_RatAdiant") Then
                 objRateioAdiantamentoInfo.NumProc_RatAdiant = Me.NumProc_RatAdiant
             End If
             
@@ -2323,33 +2317,23 @@ Public MustInherit Class _RateioAdiantamento
             
             objRateioAdiantamentoInfo.DataPrevistaPgto_RatAdiant = Me.DataPrevistaPgto_RatAdiant
             
-            If (MyBase.IsColumnNull("DataPgto_RatAdiant")) Then
-                MyBase.SetColumnNull("DataPgto_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("DataPgto_RatAdiant") Then
                 objRateioAdiantamentoInfo.DataPgto_RatAdiant = Me.DataPgto_RatAdiant
             End If
             
-            If (MyBase.IsColumnNull("ChequeNominal_RatAdiant")) Then
-                MyBase.SetColumnNull("ChequeNominal_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("ChequeNominal_RatAdiant") Then
                 objRateioAdiantamentoInfo.ChequeNominal_RatAdiant = Me.ChequeNominal_RatAdiant
             End If
             
-            If (MyBase.IsColumnNull("CodTv_RatAdiant")) Then
-                MyBase.SetColumnNull("CodTv_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("CodTv_RatAdiant") Then
                 objRateioAdiantamentoInfo.CodTv_RatAdiant = Me.CodTv_RatAdiant
             End If
             
-            If (MyBase.IsColumnNull("ValorTribIrrf_RatAdiant")) Then
-                MyBase.SetColumnNull("ValorTribIrrf_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrf_RatAdiant") Then
                 objRateioAdiantamentoInfo.ValorTribIrrf_RatAdiant = Me.ValorTribIrrf_RatAdiant
             End If
             
-            If (MyBase.IsColumnNull("CodPesFav_RatAdiant")) Then
-                MyBase.SetColumnNull("CodPesFav_RatAdiant")
-            Else
+            If Not MyBase.IsColumnNull("CodPesFav_RatAdiant") Then
                 objRateioAdiantamentoInfo.CodPesFav_RatAdiant = Me.CodPesFav_RatAdiant
             End If
         End If

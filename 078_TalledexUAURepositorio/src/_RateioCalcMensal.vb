@@ -1109,90 +1109,58 @@ Public MustInherit Class _RateioCalcMensal
         ' current row. In that case an info object with no fields set is returned.
         If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
             info.Num_RatCalcM = Me.Num_RatCalcM
-            If MyBase.IsColumnNull("Empresa_RatCalcM") Then
-                MyBase.SetColumnNull("Empresa_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("Empresa_RatCalcM") Then
                 info.Empresa_RatCalcM = Me.Empresa_RatCalcM
             End If
-            If MyBase.IsColumnNull("Obra_RatCalcM") Then
-                MyBase.SetColumnNull("Obra_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("Obra_RatCalcM") Then
                 info.Obra_RatCalcM = Me.Obra_RatCalcM
             End If
             info.NumCapRH_RatCalcM = Me.NumCapRH_RatCalcM
             info.DataFolha_RatCalcM = Me.DataFolha_RatCalcM
             info.TipoProcesso_RatCalcM = Me.TipoProcesso_RatCalcM
-            If MyBase.IsColumnNull("NumProc_RatCalcM") Then
-                MyBase.SetColumnNull("NumProc_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("NumProc_RatCalcM") Then
                 info.NumProc_RatCalcM = Me.NumProc_RatCalcM
             End If
             info.ValorProcesso_RatCalcM = Me.ValorProcesso_RatCalcM
             info.Porcentual_RatCalcM = Me.Porcentual_RatCalcM
             info.DataPrevistaPgto_RatCalcM = Me.DataPrevistaPgto_RatCalcM
-            If MyBase.IsColumnNull("DataPgto_RatCalcM") Then
-                MyBase.SetColumnNull("DataPgto_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("DataPgto_RatCalcM") Then
                 info.DataPgto_RatCalcM = Me.DataPgto_RatCalcM
             End If
-            If MyBase.IsColumnNull("ChequeNominal_RatCalcM") Then
-                MyBase.SetColumnNull("ChequeNominal_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ChequeNominal_RatCalcM") Then
                 info.ChequeNominal_RatCalcM = Me.ChequeNominal_RatCalcM
             End If
-            If MyBase.IsColumnNull("CodTv_RatCalcM") Then
-                MyBase.SetColumnNull("CodTv_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("CodTv_RatCalcM") Then
                 info.CodTv_RatCalcM = Me.CodTv_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorTribInss_RatCalcM") Then
-                MyBase.SetColumnNull("ValorTribInss_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribInss_RatCalcM") Then
                 info.ValorTribInss_RatCalcM = Me.ValorTribInss_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorTribIrrf_RatCalcM") Then
-                MyBase.SetColumnNull("ValorTribIrrf_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrf_RatCalcM") Then
                 info.ValorTribIrrf_RatCalcM = Me.ValorTribIrrf_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorTribFGTS_RatCalcM") Then
-                MyBase.SetColumnNull("ValorTribFGTS_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribFGTS_RatCalcM") Then
                 info.ValorTribFGTS_RatCalcM = Me.ValorTribFGTS_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorFGTS_RatCalcM") Then
-                MyBase.SetColumnNull("ValorFGTS_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorFGTS_RatCalcM") Then
                 info.ValorFGTS_RatCalcM = Me.ValorFGTS_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorDepFPAS_RatCalcM") Then
-                MyBase.SetColumnNull("ValorDepFPAS_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorDepFPAS_RatCalcM") Then
                 info.ValorDepFPAS_RatCalcM = Me.ValorDepFPAS_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorFgtsD_RatCalcM") Then
-                MyBase.SetColumnNull("ValorFgtsD_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorFgtsD_RatCalcM") Then
                 info.ValorFgtsD_RatCalcM = Me.ValorFgtsD_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorTribFgtsD_RatCalcM") Then
-                MyBase.SetColumnNull("ValorTribFgtsD_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribFgtsD_RatCalcM") Then
                 info.ValorTribFgtsD_RatCalcM = Me.ValorTribFgtsD_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorTribInssD_RatCalcM") Then
-                MyBase.SetColumnNull("ValorTribInssD_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribInssD_RatCalcM") Then
                 info.ValorTribInssD_RatCalcM = Me.ValorTribInssD_RatCalcM
             End If
-            If MyBase.IsColumnNull("ValorTribIrrfD_RatCalcM") Then
-                MyBase.SetColumnNull("ValorTribIrrfD_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrfD_RatCalcM") Then
                 info.ValorTribIrrfD_RatCalcM = Me.ValorTribIrrfD_RatCalcM
             End If
-            If MyBase.IsColumnNull("CodPesFav_RatCalcM") Then
-                MyBase.SetColumnNull("CodPesFav_RatCalcM")
-            Else
+            If Not MyBase.IsColumnNull("CodPesFav_RatCalcM") Then
                 info.CodPesFav_RatCalcM = Me.CodPesFav_RatCalcM
             End If
         End If

@@ -3296,14 +3296,10 @@ Public MustInherit Class _RateioCalculo
             ' For nullable columns, the info property is assigned only when the row holds a
             ' value. A null stays unassigned on the info object instead of arriving as 0 or an
             ' empty string.
-            If MyBase.IsColumnNull(ColumnNames.Empresa_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.Empresa_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Empresa_RatCalc) Then
                 objRateioCalculoInfo.Empresa_RatCalc = Me.Empresa_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.Obra_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.Obra_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Obra_RatCalc) Then
                 objRateioCalculoInfo.Obra_RatCalc = Me.Obra_RatCalc
             End If
             ' These columns are read without a null test, matching the unconditional copies in
@@ -3311,77 +3307,49 @@ Public MustInherit Class _RateioCalculo
             objRateioCalculoInfo.NumCapRH_RatCalc = Me.NumCapRH_RatCalc
             objRateioCalculoInfo.DataFolha_RatCalc = Me.DataFolha_RatCalc
             objRateioCalculoInfo.TipoProcesso_RatCalc = Me.TipoProcesso_RatCalc
-            If MyBase.IsColumnNull(ColumnNames.NumProc_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.NumProc_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumProc_RatCalc) Then
                 objRateioCalculoInfo.NumProc_RatCalc = Me.NumProc_RatCalc
             End If
             objRateioCalculoInfo.ValorProcesso_RatCalc = Me.ValorProcesso_RatCalc
             objRateioCalculoInfo.Porcentual_RatCalc = Me.Porcentual_RatCalc
             objRateioCalculoInfo.DataPrevistaPgto_RatCalc = Me.DataPrevistaPgto_RatCalc
-            If MyBase.IsColumnNull(ColumnNames.DataPgto_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.DataPgto_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataPgto_RatCalc) Then
                 objRateioCalculoInfo.DataPgto_RatCalc = Me.DataPgto_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ChequeNominal_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ChequeNominal_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ChequeNominal_RatCalc) Then
                 objRateioCalculoInfo.ChequeNominal_RatCalc = Me.ChequeNominal_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodTv_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.CodTv_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodTv_RatCalc) Then
                 objRateioCalculoInfo.CodTv_RatCalc = Me.CodTv_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribInss_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribInss_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribInss_RatCalc) Then
                 objRateioCalculoInfo.ValorTribInss_RatCalc = Me.ValorTribInss_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribIrrf_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribIrrf_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribIrrf_RatCalc) Then
                 objRateioCalculoInfo.ValorTribIrrf_RatCalc = Me.ValorTribIrrf_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribFGTS_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribFGTS_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribFGTS_RatCalc) Then
                 objRateioCalculoInfo.ValorTribFGTS_RatCalc = Me.ValorTribFGTS_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFGTS_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFGTS_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFGTS_RatCalc) Then
                 objRateioCalculoInfo.ValorFGTS_RatCalc = Me.ValorFGTS_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorDepFPAS_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorDepFPAS_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorDepFPAS_RatCalc) Then
                 objRateioCalculoInfo.ValorDepFPAS_RatCalc = Me.ValorDepFPAS_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFgtsD_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFgtsD_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFgtsD_RatCalc) Then
                 objRateioCalculoInfo.ValorFgtsD_RatCalc = Me.ValorFgtsD_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribFgtsD_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribFgtsD_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribFgtsD_RatCalc) Then
                 objRateioCalculoInfo.ValorTribFgtsD_RatCalc = Me.ValorTribFgtsD_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribInssD_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribInssD_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribInssD_RatCalc) Then
                 objRateioCalculoInfo.ValorTribInssD_RatCalc = Me.ValorTribInssD_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribIrrfD_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribIrrfD_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribIrrfD_RatCalc) Then
                 objRateioCalculoInfo.ValorTribIrrfD_RatCalc = Me.ValorTribIrrfD_RatCalc
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodPesFav_RatCalc) Then
-                MyBase.SetColumnNull(ColumnNames.CodPesFav_RatCalc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodPesFav_RatCalc) Then
                 objRateioCalculoInfo.CodPesFav_RatCalc = Me.CodPesFav_RatCalc
             End If
         End If

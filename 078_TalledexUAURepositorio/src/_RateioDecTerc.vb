@@ -993,16 +993,11 @@ Public MustInherit Class _RateioDecTerc
         ' whose cursor has moved past the last row.
         If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objRateioDecTercInfo.Num_RatDecTerc = Me.Num_RatDecTerc
-            ' When a column is null, the info's field is simply not assigned. The
-            ' SetColumnNull call acts on this entity's own row, not on the info.
-            If MyBase.IsColumnNull("Empresa_RatDecTerc") Then
-                MyBase.SetColumnNull("Empresa_RatDecTerc")
-            Else
+            ' When a column is null, the info's field is simply not assigned.
+            If Not MyBase.IsColumnNull("Empresa_RatDecTerc") Then
                 objRateioDecTercInfo.Empresa_RatDecTerc = Me.Empresa_RatDecTerc
             End If
-            If MyBase.IsColumnNull("Obra_RatDecTerc") Then
-                MyBase.SetColumnNull("Obra_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("Obra_RatDecTerc") Then
                 objRateioDecTercInfo.Obra_RatDecTerc = Me.Obra_RatDecTerc
             End If
             ' These columns are read without a null check, matching the unchecked copies in
@@ -1010,52 +1005,34 @@ Public MustInherit Class _RateioDecTerc
             objRateioDecTercInfo.NumCapRH_RatDecTerc = Me.NumCapRH_RatDecTerc
             objRateioDecTercInfo.DataFolha_RatDecTerc = Me.DataFolha_RatDecTerc
             objRateioDecTercInfo.TipoProcesso_RatDecTerc = Me.TipoProcesso_RatDecTerc
-            If MyBase.IsColumnNull("NumProc_RatDecTerc") Then
-                MyBase.SetColumnNull("NumProc_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("NumProc_RatDecTerc") Then
                 objRateioDecTercInfo.NumProc_RatDecTerc = Me.NumProc_RatDecTerc
             End If
             objRateioDecTercInfo.ValorProcesso_RatDecTerc = Me.ValorProcesso_RatDecTerc
             objRateioDecTercInfo.Porcentual_RatDecTerc = Me.Porcentual_RatDecTerc
             objRateioDecTercInfo.DataPrevistaPgto_RatDecTerc = Me.DataPrevistaPgto_RatDecTerc
-            If MyBase.IsColumnNull("DataPgto_RatDecTerc") Then
-                MyBase.SetColumnNull("DataPgto_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("DataPgto_RatDecTerc") Then
                 objRateioDecTercInfo.DataPgto_RatDecTerc = Me.DataPgto_RatDecTerc
             End If
-            If MyBase.IsColumnNull("ChequeNominal_RatDecTerc") Then
-                MyBase.SetColumnNull("ChequeNominal_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("ChequeNominal_RatDecTerc") Then
                 objRateioDecTercInfo.ChequeNominal_RatDecTerc = Me.ChequeNominal_RatDecTerc
             End If
-            If MyBase.IsColumnNull("CodTv_RatDecTerc") Then
-                MyBase.SetColumnNull("CodTv_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("CodTv_RatDecTerc") Then
                 objRateioDecTercInfo.CodTv_RatDecTerc = Me.CodTv_RatDecTerc
             End If
-            If MyBase.IsColumnNull("ValorTribInss_RatDecTerc") Then
-                MyBase.SetColumnNull("ValorTribInss_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribInss_RatDecTerc") Then
                 objRateioDecTercInfo.ValorTribInss_RatDecTerc = Me.ValorTribInss_RatDecTerc
             End If
-            If MyBase.IsColumnNull("ValorTribIrrf_RatDecTerc") Then
-                MyBase.SetColumnNull("ValorTribIrrf_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribIrrf_RatDecTerc") Then
                 objRateioDecTercInfo.ValorTribIrrf_RatDecTerc = Me.ValorTribIrrf_RatDecTerc
             End If
-            If MyBase.IsColumnNull("ValorTribFGTS_RatDecTerc") Then
-                MyBase.SetColumnNull("ValorTribFGTS_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("ValorTribFGTS_RatDecTerc") Then
                 objRateioDecTercInfo.ValorTribFGTS_RatDecTerc = Me.ValorTribFGTS_RatDecTerc
             End If
-            If MyBase.IsColumnNull("ValorFGTS_RatDecTerc") Then
-                MyBase.SetColumnNull("ValorFGTS_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("ValorFGTS_RatDecTerc") Then
                 objRateioDecTercInfo.ValorFGTS_RatDecTerc = Me.ValorFGTS_RatDecTerc
             End If
-            If MyBase.IsColumnNull("CodPesFav_RatDecTerc") Then
-                MyBase.SetColumnNull("CodPesFav_RatDecTerc")
-            Else
+            If Not MyBase.IsColumnNull("CodPesFav_RatDecTerc") Then
                 objRateioDecTercInfo.CodPesFav_RatDecTerc = Me.CodPesFav_RatDecTerc
             End If
             objRateioDecTercInfo.ValorDepFPAS_RatDecTerc = Me.ValorDepFPAS_RatDecTerc

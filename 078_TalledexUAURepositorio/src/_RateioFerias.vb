@@ -1166,14 +1166,10 @@ Public MustInherit Class _RateioFerias
 			objRateioFeriasInfo.Num_RatFer = Me.Num_RatFer
 			' For a null column the info member keeps its default instead of being read through
 			' the typed property.
-			If MyBase.IsColumnNull("Empresa_RatFer") Then
-				MyBase.SetColumnNull("Empresa_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("Empresa_RatFer") Then
 				objRateioFeriasInfo.Empresa_RatFer = Me.Empresa_RatFer
 			End If
-			If MyBase.IsColumnNull("Obra_RatFer") Then
-				MyBase.SetColumnNull("Obra_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("Obra_RatFer") Then
 				objRateioFeriasInfo.Obra_RatFer = Me.Obra_RatFer
 			End If
 			' These columns are read without a null check.
@@ -1181,37 +1177,25 @@ Public MustInherit Class _RateioFerias
 			objRateioFeriasInfo.NumFer_RatFer = Me.NumFer_RatFer
 			objRateioFeriasInfo.DataAnoAq_RatFer = Me.DataAnoAq_RatFer
 			objRateioFeriasInfo.TipoProcesso_RatFer = Me.TipoProcesso_RatFer
-			If MyBase.IsColumnNull("NumProc_RatFer") Then
-				MyBase.SetColumnNull("NumProc_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("NumProc_RatFer") Then
 				objRateioFeriasInfo.NumProc_RatFer = Me.NumProc_RatFer
 			End If
 			objRateioFeriasInfo.ValorProcesso_RatFer = Me.ValorProcesso_RatFer
 			objRateioFeriasInfo.Porcentual_RatFer = Me.Porcentual_RatFer
 			objRateioFeriasInfo.DataPrevistaPgto_RatFer = Me.DataPrevistaPgto_RatFer
-			If MyBase.IsColumnNull("DataPgto_RatFer") Then
-				MyBase.SetColumnNull("DataPgto_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("DataPgto_RatFer") Then
 				objRateioFeriasInfo.DataPgto_RatFer = Me.DataPgto_RatFer
 			End If
-			If MyBase.IsColumnNull("ChequeNominal_RatFer") Then
-				MyBase.SetColumnNull("ChequeNominal_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("ChequeNominal_RatFer") Then
 				objRateioFeriasInfo.ChequeNominal_RatFer = Me.ChequeNominal_RatFer
 			End If
-			If MyBase.IsColumnNull("CodTv_RatFer") Then
-				MyBase.SetColumnNull("CodTv_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("CodTv_RatFer") Then
 				objRateioFeriasInfo.CodTv_RatFer = Me.CodTv_RatFer
 			End If
-			If MyBase.IsColumnNull("ValorTribIrrf_RatFer") Then
-				MyBase.SetColumnNull("ValorTribIrrf_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("ValorTribIrrf_RatFer") Then
 				objRateioFeriasInfo.ValorTribIrrf_RatFer = Me.ValorTribIrrf_RatFer
 			End If
-			If MyBase.IsColumnNull("CodPesFav_RatFer") Then
-				MyBase.SetColumnNull("CodPesFav_RatFer")
-			Else
+			If Not MyBase.IsColumnNull("CodPesFav_RatFer") Then
 				objRateioFeriasInfo.CodPesFav_RatFer = Me.CodPesFav_RatFer
 			End If
 		End If

@@ -2516,110 +2516,70 @@ Public MustInherit Class _RateioRescisao
             ' the row leaves the matching info field unassigned.
             objRateioRescisaoInfo.Num_RatRes = Me.Num_RatRes
             objRateioRescisaoInfo.Tipo_RatRes = Me.Tipo_RatRes
-            If MyBase.IsColumnNull(ColumnNames.Empresa_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.Empresa_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Empresa_RatRes) Then
                 objRateioRescisaoInfo.Empresa_RatRes = Me.Empresa_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.Obra_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.Obra_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Obra_RatRes) Then
                 objRateioRescisaoInfo.Obra_RatRes = Me.Obra_RatRes
             End If
             objRateioRescisaoInfo.NumCapRH_RatRes = Me.NumCapRH_RatRes
             objRateioRescisaoInfo.NumRes_RatRes = Me.NumRes_RatRes
             objRateioRescisaoInfo.TipoProcesso_RatRes = Me.TipoProcesso_RatRes
-            If MyBase.IsColumnNull(ColumnNames.NumProc_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.NumProc_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumProc_RatRes) Then
                 objRateioRescisaoInfo.NumProc_RatRes = Me.NumProc_RatRes
             End If
             objRateioRescisaoInfo.ValorProcesso_RatRes = Me.ValorProcesso_RatRes
             objRateioRescisaoInfo.Porcentual_RatRes = Me.Porcentual_RatRes
             objRateioRescisaoInfo.DataPrevistaPgto_RatRes = Me.DataPrevistaPgto_RatRes
-            If MyBase.IsColumnNull(ColumnNames.DataPgto_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.DataPgto_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataPgto_RatRes) Then
                 objRateioRescisaoInfo.DataPgto_RatRes = Me.DataPgto_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ChequeNominal_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ChequeNominal_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ChequeNominal_RatRes) Then
                 objRateioRescisaoInfo.ChequeNominal_RatRes = Me.ChequeNominal_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodTv_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.CodTv_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodTv_RatRes) Then
                 objRateioRescisaoInfo.CodTv_RatRes = Me.CodTv_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribInss_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribInss_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribInss_RatRes) Then
                 objRateioRescisaoInfo.ValorTribInss_RatRes = Me.ValorTribInss_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribIrrf_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribIrrf_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribIrrf_RatRes) Then
                 objRateioRescisaoInfo.ValorTribIrrf_RatRes = Me.ValorTribIrrf_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribFGTS_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribFGTS_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribFGTS_RatRes) Then
                 objRateioRescisaoInfo.ValorTribFGTS_RatRes = Me.ValorTribFGTS_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFGTS_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFGTS_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFGTS_RatRes) Then
                 objRateioRescisaoInfo.ValorFGTS_RatRes = Me.ValorFGTS_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorDepFPAS_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorDepFPAS_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorDepFPAS_RatRes) Then
                 objRateioRescisaoInfo.ValorDepFPAS_RatRes = Me.ValorDepFPAS_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribFGTSD_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribFGTSD_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribFGTSD_RatRes) Then
                 objRateioRescisaoInfo.ValorTribFGTSD_RatRes = Me.ValorTribFGTSD_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFGTSD_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFGTSD_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFGTSD_RatRes) Then
                 objRateioRescisaoInfo.ValorFGTSD_RatRes = Me.ValorFGTSD_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFGTSExtrato_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFGTSExtrato_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFGTSExtrato_RatRes) Then
                 objRateioRescisaoInfo.ValorFGTSExtrato_RatRes = Me.ValorFGTSExtrato_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFGTSAnt_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFGTSAnt_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFGTSAnt_RatRes) Then
                 objRateioRescisaoInfo.ValorFGTSAnt_RatRes = Me.ValorFGTSAnt_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorFGTSMulta_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorFGTSMulta_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorFGTSMulta_RatRes) Then
                 objRateioRescisaoInfo.ValorFGTSMulta_RatRes = Me.ValorFGTSMulta_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodPesFav_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.CodPesFav_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodPesFav_RatRes) Then
                 objRateioRescisaoInfo.CodPesFav_RatRes = Me.CodPesFav_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.DataRescisao_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.DataRescisao_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataRescisao_RatRes) Then
                 objRateioRescisaoInfo.DataRescisao_RatRes = Me.DataRescisao_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribInssF_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribInssF_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribInssF_RatRes) Then
                 objRateioRescisaoInfo.ValorTribInssF_RatRes = Me.ValorTribInssF_RatRes
             End If
-            If MyBase.IsColumnNull(ColumnNames.ValorTribInssD_RatRes) Then
-                MyBase.SetColumnNull(ColumnNames.ValorTribInssD_RatRes)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ValorTribInssD_RatRes) Then
                 objRateioRescisaoInfo.ValorTribInssD_RatRes = Me.ValorTribInssD_RatRes
             End If
         End If

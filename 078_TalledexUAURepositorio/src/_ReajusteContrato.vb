@@ -1341,24 +1341,16 @@ Public MustInherit Class _ReajusteContrato
 			info.Empresa_rc = Me.Empresa_rc
 			info.Contrato_rc = Me.Contrato_rc
 			info.Cod_rc = Me.Cod_rc
-			If MyBase.IsColumnNull(ColumnNames.Retro_rc) Then
-				MyBase.SetColumnNull(ColumnNames.Retro_rc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Retro_rc) Then
 				info.Retro_rc = Me.Retro_rc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Freq_rc) Then
-				MyBase.SetColumnNull(ColumnNames.Freq_rc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Freq_rc) Then
 				info.Freq_rc = Me.Freq_rc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DtCriacao_rc) Then
-				MyBase.SetColumnNull(ColumnNames.DtCriacao_rc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DtCriacao_rc) Then
 				info.DtCriacao_rc = Me.DtCriacao_rc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Quem_rc) Then
-				MyBase.SetColumnNull(ColumnNames.Quem_rc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Quem_rc) Then
 				info.Quem_rc = Me.Quem_rc
 			End If
 		End If

@@ -1198,27 +1198,19 @@ Public Function GetInfoData() As ReajusteContratoHistInfo
   		objReajusteContratoHistInfo.NumHist_rchist = Me.NumHist_rchist
   		objReajusteContratoHistInfo.Cod_rcHist = Me.Cod_rcHist
   
-		If Me.IsColumnNull(ColumnNames.Retro_rcHist) Then
-			Me.SetColumnNull(ColumnNames.Retro_rcHist)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Retro_rcHist) Then
 			objReajusteContratoHistInfo.Retro_rcHist = Me.Retro_rcHist
 		End If
 		
-		If Me.IsColumnNull(ColumnNames.Freq_rcHist) Then
-			Me.SetColumnNull(ColumnNames.Freq_rcHist)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Freq_rcHist) Then
 			objReajusteContratoHistInfo.Freq_rcHist = Me.Freq_rcHist
 		End If
 		
-		If Me.IsColumnNull(ColumnNames.DtCriacao_rcHist) Then
-			Me.SetColumnNull(ColumnNames.DtCriacao_rcHist)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.DtCriacao_rcHist) Then
 			objReajusteContratoHistInfo.DtCriacao_rcHist = Me.DtCriacao_rcHist
 		End If
 		
-		If Me.IsColumnNull(ColumnNames.Quem_rcHist) Then
-			Me.SetColumnNull(ColumnNames.Quem_rcHist)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Quem_rcHist) Then
 			objReajusteContratoHistInfo.Quem_rcHist = Me.Quem_rcHist
 		End If
 		

@@ -3024,49 +3024,33 @@ End Class
 			' check (ComRes_Rea, ValRes_Rea, Antecipado_Rea, StatusCarteira_Rea,
 			' ValDescontoCondicional_Rea, the key columns and Agrupado_Rea) go through the typed
 			' getter whatever the stored value is.
-			If IsColumnNull("DataEmis_Rea") Then
-				MyBase.SetColumnNull("DataEmis_Rea")
-			Else 
+			If Not IsColumnNull("DataEmis_Rea") Then
 				objRecebAutoInfo.DataEmis_Rea = Me.DataEmis_Rea
 			End If 
-			If IsColumnNull("ValorPar_Rea") Then
-				MyBase.SetColumnNull("ValorPar_Rea")
-			Else 
+			If Not IsColumnNull("ValorPar_Rea") Then
 				objRecebAutoInfo.ValorPar_Rea = Me.ValorPar_Rea
 			End If 
-			If IsColumnNull("Status_Rea") Then
-				MyBase.SetColumnNull("Status_Rea")
-			Else 
+			If Not IsColumnNull("Status_Rea") Then
 				objRecebAutoInfo.Status_Rea = Me.Status_Rea
 			End If 
 			objRecebAutoInfo.ComRes_Rea = Me.ComRes_Rea
 			objRecebAutoInfo.ValRes_Rea = Me.ValRes_Rea
-			If IsColumnNull("DataGera_REa") Then
-				MyBase.SetColumnNull("DataGera_REa")
-			Else 
+			If Not IsColumnNull("DataGera_REa") Then
 				objRecebAutoInfo.DataGera_REa = Me.DataGera_REa
 			End If 
-			If IsColumnNull("NumArq_Rea") Then
-				MyBase.SetColumnNull("NumArq_Rea")
-			Else 
+			If Not IsColumnNull("NumArq_Rea") Then
 				objRecebAutoInfo.NumArq_Rea = Me.NumArq_Rea
 			End If 
 			objRecebAutoInfo.Antecipado_Rea = Me.Antecipado_Rea
 			objRecebAutoInfo.StatusCarteira_Rea = Me.StatusCarteira_Rea
-			If IsColumnNull("ValDesc_Rea") Then
-				MyBase.SetColumnNull("ValDesc_Rea")
-			Else 
+			If Not IsColumnNull("ValDesc_Rea") Then
 				objRecebAutoInfo.ValDesc_Rea = Me.ValDesc_Rea
 			End If 
-			If IsColumnNull("ValRecebido_Rea") Then
-				MyBase.SetColumnNull("ValRecebido_Rea")
-			Else 
+			If Not IsColumnNull("ValRecebido_Rea") Then
 				objRecebAutoInfo.ValRecebido_Rea = Me.ValRecebido_Rea
 			End If 
 			objRecebAutoInfo.ValDescontoCondicional_Rea = Me.ValDescontoCondicional_Rea
-			If IsColumnNull("DataLimiteDescCond_Rea") Then
-				MyBase.SetColumnNull("DataLimiteDescCond_Rea")
-			Else 
+			If Not IsColumnNull("DataLimiteDescCond_Rea") Then
 				objRecebAutoInfo.DataLimiteDescCond_Rea = Me.DataLimiteDescCond_Rea
 			End If 
 		End If

@@ -3687,14 +3687,10 @@ Public MustInherit Class _RecebAutoConfirmado
 			objRecebAutoConfirmadoInfo.Agrupado_Rea = Me.Agrupado_Rea
 			' When a nullable column is NULL its info property is not assigned, so it keeps the
 			' default it has in a new RecebAutoConfirmadoInfo.
-			If MyBase.IsColumnNull(ColumnNames.ValorPar_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.ValorPar_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValorPar_Rea) Then
 				objRecebAutoConfirmadoInfo.ValorPar_Rea = Me.ValorPar_Rea
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Status_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.Status_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Status_Rea) Then
 				objRecebAutoConfirmadoInfo.Status_Rea = Me.Status_Rea
 			End If
 			objRecebAutoConfirmadoInfo.ComRes_Rea = Me.ComRes_Rea
@@ -3704,37 +3700,25 @@ Public MustInherit Class _RecebAutoConfirmado
 			objRecebAutoConfirmadoInfo.Antecipado_Rea = Me.Antecipado_Rea
 			objRecebAutoConfirmadoInfo.StatusCarteira_Rea = Me.StatusCarteira_Rea
 			objRecebAutoConfirmadoInfo.UsrCad_Rea = Me.UsrCad_Rea
-			If MyBase.IsColumnNull(ColumnNames.UsrAlt_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.UsrAlt_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_Rea) Then
 				objRecebAutoConfirmadoInfo.UsrAlt_Rea = Me.UsrAlt_Rea
 			End If
 			objRecebAutoConfirmadoInfo.OcorrenciaExclusao_Rea = Me.OcorrenciaExclusao_Rea
-			If MyBase.IsColumnNull(ColumnNames.DataExclusao_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.DataExclusao_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataExclusao_Rea) Then
 				objRecebAutoConfirmadoInfo.DataExclusao_Rea = Me.DataExclusao_Rea
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataEmis_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.DataEmis_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataEmis_Rea) Then
 				objRecebAutoConfirmadoInfo.DataEmis_Rea = Me.DataEmis_Rea
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ValDesc_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.ValDesc_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ValDesc_Rea) Then
 				objRecebAutoConfirmadoInfo.ValDesc_Rea = Me.ValDesc_Rea
 			End If
-			If MyBase.IsColumnNull(ColumnNames.StatusConstrugiro_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.StatusConstrugiro_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.StatusConstrugiro_Rea) Then
 				objRecebAutoConfirmadoInfo.StatusConstrugiro_Rea = Me.StatusConstrugiro_Rea
 			End If
 			objRecebAutoConfirmadoInfo.NumBol_Rea = Me.NumBol_Rea
 			objRecebAutoConfirmadoInfo.ValDescontoCondicional_Rea = Me.ValDescontoCondicional_Rea
-			If MyBase.IsColumnNull(ColumnNames.DataLimiteDescCond_Rea) Then
-				MyBase.SetColumnNull(ColumnNames.DataLimiteDescCond_Rea)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataLimiteDescCond_Rea) Then
 				objRecebAutoConfirmadoInfo.DataLimiteDescCond_Rea = Me.DataLimiteDescCond_Rea
 			End If
 		End If

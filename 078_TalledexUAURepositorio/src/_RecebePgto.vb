@@ -2100,101 +2100,62 @@ Public MustInherit Class _RecebePgto
 			objInfo.NumCont_Rpg = Me.NumCont_Rpg
 
 			' A null column leaves the matching field on the info object unassigned, and only
-			' non-null values are copied. The SetColumnNull call here acts on this entity, not on
-			' objInfo.
-			If MyBase.IsColumnNull(ColumnNames.BancoChq_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.BancoChq_Rpg)
-			Else
+			' non-null values are copied.
+			If Not MyBase.IsColumnNull(ColumnNames.BancoChq_Rpg) Then
 				objInfo.BancoChq_Rpg = Me.BancoChq_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.AgenciaChq_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.AgenciaChq_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.AgenciaChq_Rpg) Then
 				objInfo.AgenciaChq_Rpg = Me.AgenciaChq_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ContaChq_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.ContaChq_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ContaChq_Rpg) Then
 				objInfo.ContaChq_Rpg = Me.ContaChq_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ProrrogaChq_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.ProrrogaChq_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ProrrogaChq_Rpg) Then
 				objInfo.ProrrogaChq_Rpg = Me.ProrrogaChq_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Cheque_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.Cheque_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Cheque_Rpg) Then
 				objInfo.Cheque_Rpg = Me.Cheque_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataCad_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.DataCad_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataCad_Rpg) Then
 				objInfo.DataCad_Rpg = Me.DataCad_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Valor_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.Valor_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Valor_Rpg) Then
 				objInfo.Valor_Rpg = Me.Valor_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DescTit_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.DescTit_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DescTit_Rpg) Then
 				objInfo.DescTit_Rpg = Me.DescTit_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.UserResp_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.UserResp_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.UserResp_Rpg) Then
 				objInfo.UserResp_Rpg = Me.UserResp_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.User_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.User_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.User_Rpg) Then
 				objInfo.User_Rpg = Me.User_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Status_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.Status_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Status_Rpg) Then
 				objInfo.Status_Rpg = Me.Status_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.BancoDep_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.BancoDep_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.BancoDep_Rpg) Then
 				objInfo.BancoDep_Rpg = Me.BancoDep_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataDep_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.DataDep_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataDep_Rpg) Then
 				objInfo.DataDep_Rpg = Me.DataDep_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.AgenciaDep_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.AgenciaDep_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.AgenciaDep_Rpg) Then
 				objInfo.AgenciaDep_Rpg = Me.AgenciaDep_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ContaDep_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.ContaDep_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ContaDep_Rpg) Then
 				objInfo.ContaDep_Rpg = Me.ContaDep_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.NumDep_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.NumDep_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumDep_Rpg) Then
 				objInfo.NumDep_Rpg = Me.NumDep_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataDev_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.DataDev_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataDev_Rpg) Then
 				objInfo.DataDev_Rpg = Me.DataDev_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Cliente_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.Cliente_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Cliente_Rpg) Then
 				objInfo.Cliente_Rpg = Me.Cliente_Rpg
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataConciliacao_Rpg) Then
-				MyBase.SetColumnNull(ColumnNames.DataConciliacao_Rpg)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataConciliacao_Rpg) Then
 				objInfo.DataConciliacao_Rpg = Me.DataConciliacao_Rpg
 			End If
 		End If

@@ -2374,17 +2374,12 @@ Public MustInherit Class _RecebePgtoCartao
             objRecebePgtoCartaoInfo.NumCont_rpc = Me.NumCont_rpc
             objRecebePgtoCartaoInfo.Empresa_rpc = Me.Empresa_rpc
             ' A null column assigns nothing on the returned object, so that member keeps
-            ' whatever RecebePgtoCartaoInfo starts with. The SetColumnNull call in this branch
-            ' acts on this entity's current row, not on the returned object.
-            If Me.IsColumnNull("Conta_rpc") Then
-                Me.SetColumnNull("Conta_rpc")
-            Else
+            ' whatever RecebePgtoCartaoInfo starts with.
+            If Not Me.IsColumnNull("Conta_rpc") Then
                 objRecebePgtoCartaoInfo.Conta_rpc = Me.Conta_rpc
             End If
 
-            If Me.IsColumnNull("Banco_rpc") Then
-                Me.SetColumnNull("Banco_rpc")
-            Else
+            If Not Me.IsColumnNull("Banco_rpc") Then
                 objRecebePgtoCartaoInfo.Banco_rpc = Me.Banco_rpc
             End If
 
@@ -2394,27 +2389,19 @@ Public MustInherit Class _RecebePgtoCartao
             objRecebePgtoCartaoInfo.CodAutorizacao_rpc = Me.CodAutorizacao_rpc
             objRecebePgtoCartaoInfo.ValorTaxaCartao_rpc = Me.ValorTaxaCartao_rpc
             objRecebePgtoCartaoInfo.Modalidade_rpc = Me.Modalidade_rpc
-            If Me.IsColumnNull("TotalParcelas_rpc") Then
-                Me.SetColumnNull("TotalParcelas_rpc")
-            Else
+            If Not Me.IsColumnNull("TotalParcelas_rpc") Then
                 objRecebePgtoCartaoInfo.TotalParcelas_rpc = Me.TotalParcelas_rpc
             End If
 
-            If Me.IsColumnNull("NumResumoVenda_rpc") Then
-                Me.SetColumnNull("NumResumoVenda_rpc")
-            Else
+            If Not Me.IsColumnNull("NumResumoVenda_rpc") Then
                 objRecebePgtoCartaoInfo.NumResumoVenda_rpc = Me.NumResumoVenda_rpc
             End If
 
-            If Me.IsColumnNull("EntSai_Rpc") Then
-                Me.SetColumnNull("EntSai_Rpc")
-            Else
+            If Not Me.IsColumnNull("EntSai_Rpc") Then
                 objRecebePgtoCartaoInfo.EntSai_Rpc = Me.EntSai_Rpc
             End If
 
-            If Me.IsColumnNull("NumEs_Rpc") Then
-                Me.SetColumnNull("NumEs_Rpc")
-            Else
+            If Not Me.IsColumnNull("NumEs_Rpc") Then
                 objRecebePgtoCartaoInfo.NumEs_Rpc = Me.NumEs_Rpc
             End If
 

@@ -120,38 +120,29 @@ Partial Public MustInherit Class _RecebePgtoDiv
             objInfo.CapDesconto_Rpd = Me.CapDesconto_Rpd
             ' Six columns are checked for null before reading: PercentDescAntec_Rpd,
             ' CapTaxaBol_Rpd, HistLancRec_Rpd, DataContabil_Rpd, CapDescontoCondicional_Rpd
-            ' and NumMdr_Rpd. For a null column the info property keeps its default value, and
-            ' SetColumnNull is called on this entity, not on objInfo. Reading the row
-            ' therefore also writes to it. Every other column is copied without a null check.
-            If Me.IsColumnNull("PercentDescAntec_Rpd") Then
-                Me.SetColumnNull("PercentDescAntec_Rpd")
-            Else
+            ' and NumMdr_Rpd. For a null column the info property keeps its default value.
+            ' Every other column is copied without a null check.
+            If Not Me.IsColumnNull("PercentDescAntec_Rpd") Then
                 objInfo.PercentDescAntec_Rpd = Me.PercentDescAntec_Rpd
             End If
             objInfo.CapDescontoAntec_Rpd = Me.CapDescontoAntec_Rpd
             objInfo.PercentJurCompEmb_Rpd = Me.PercentJurCompEmb_Rpd
             objInfo.PercentCorrEmb_Rpd = Me.PercentCorrEmb_Rpd
             objInfo.PercentTaxaBol_Rpd = Me.PercentTaxaBol_Rpd
-            If Me.IsColumnNull("CapTaxaBol_Rpd") Then
-                Me.SetColumnNull("CapTaxaBol_Rpd")
-            Else
+            If Not Me.IsColumnNull("CapTaxaBol_Rpd") Then
                 objInfo.CapTaxaBol_Rpd = Me.CapTaxaBol_Rpd
             End If
             objInfo.ObraFiscal_Rpd = Me.ObraFiscal_Rpd
             objInfo.PercentDescontoCusta_Rpd = Me.PercentDescontoCusta_Rpd
             objInfo.CapDescontoCusta_Rpd = Me.CapDescontoCusta_Rpd
             objInfo.PercentDescontoImposto_Rpd = Me.PercentDescontoImposto_Rpd
-            If Me.IsColumnNull("HistLancRec_Rpd") Then
-                Me.SetColumnNull("HistLancRec_Rpd")
-            Else
+            If Not Me.IsColumnNull("HistLancRec_Rpd") Then
                 objInfo.HistLancRec_Rpd = Me.HistLancRec_Rpd
             End If
             objInfo.CapRepasse_Rpd = Me.CapRepasse_Rpd
             ' When the accounting date is null, objInfo.DataContabil_Rpd keeps whatever
             ' default the info class gives it. It does not carry a null.
-            If Me.IsColumnNull("DataContabil_Rpd") Then
-                Me.SetColumnNull("DataContabil_Rpd")
-            Else
+            If Not Me.IsColumnNull("DataContabil_Rpd") Then
                 objInfo.DataContabil_Rpd = Me.DataContabil_Rpd
             End If
             objInfo.ValorPrincipalPrice_rpd = Me.ValorPrincipalPrice_rpd
@@ -159,15 +150,11 @@ Partial Public MustInherit Class _RecebePgtoDiv
             ' This literal keeps the lowercase "_rpd" suffix of the column name. A case change
             ' must be made here as well as in the property names and in
             ' RecebePgtoDivColumnNames.
-            If Me.IsColumnNull("CapDescontoCondicional_rpd") Then
-                Me.SetColumnNull("CapDescontoCondicional_rpd")
-            Else
+            If Not Me.IsColumnNull("CapDescontoCondicional_rpd") Then
                 objInfo.CapDescontoCondicional_rpd = Me.CapDescontoCondicional_rpd
             End If
             objInfo.PercentDescontoCondicional_rpd = Me.PercentDescontoCondicional_rpd
-            If Me.IsColumnNull("NumMdr_Rpd") Then
-                Me.SetColumnNull("NumMdr_Rpd")
-            Else
+            If Not Me.IsColumnNull("NumMdr_Rpd") Then
                 objInfo.NumMdr_Rpd = Me.NumMdr_Rpd
             End If
         End If

@@ -232,14 +232,10 @@ Partial Public MustInherit Class _RecebePgtoDivEstorno
 				objRecebePgtoDivEstornoInfo.CapDescontoCusta_rpde = CapDescontoCusta_rpde
 				objRecebePgtoDivEstornoInfo.CapRepasse_rpde = CapRepasse_rpde
 				' A null column leaves the matching field of the result at its default value.
-				If IsColumnNull("HistLancRec_rpde") Then
-					SetColumnNull("HistLancRec_rpde")
-				Else					
+				If Not IsColumnNull("HistLancRec_rpde") Then
 					objRecebePgtoDivEstornoInfo.HistLancRec_rpde = HistLancRec_rpde
 				End If
-				If IsColumnNull("DataContabil_rpde") Then
-					SetColumnNull("DataContabil_rpde")
-				Else					
+				If Not IsColumnNull("DataContabil_rpde") Then
 					objRecebePgtoDivEstornoInfo.DataContabil_rpde = DataContabil_rpde
 				End If
 				objRecebePgtoDivEstornoInfo.DataVenci_rpde = DataVenci_rpde
@@ -247,9 +243,7 @@ Partial Public MustInherit Class _RecebePgtoDivEstorno
 				objRecebePgtoDivEstornoInfo.TotParcGrupo_rpde = TotParcGrupo_rpde
 				objRecebePgtoDivEstornoInfo.DataCad_rpde = DataCad_rpde
 				objRecebePgtoDivEstornoInfo.UsrCad_rpde = UsrCad_rpde
-				If IsColumnNull("CapDescontoCondicional_rpde") Then
-					SetColumnNull("CapDescontoCondicional_rpde")
-				Else					
+				If Not IsColumnNull("CapDescontoCondicional_rpde") Then
 					objRecebePgtoDivEstornoInfo.CapDescontoCondicional_rpde = CapDescontoCondicional_rpde
 				End If
 			End If

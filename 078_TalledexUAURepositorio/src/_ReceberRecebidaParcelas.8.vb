@@ -125,251 +125,167 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
         ' This pattern holds for every checked column. On null, the field in objInfo keeps the
         ' value a new ReceberRecebidaParcelasInfo starts with, so a null column and that initial
         ' value look the same to the caller.
-        If IsColumnNull("ValorCorrecao_prcVenda") Then
-            ' SetColumnNull is called on this entity's current row, not on objInfo, so reading the
-            ' data also calls into the row.
-            SetColumnNull("ValorCorrecao_prcVenda")
-        Else
+        If Not IsColumnNull("ValorCorrecao_prcVenda") Then
             objInfo.ValorCorrecao_prcVenda = ValorCorrecao_prcVenda
         End If
 
-        If IsColumnNull("ValorCorrecaoAtr_prcVenda") Then
-            SetColumnNull("ValorCorrecaoAtr_prcVenda")
-        Else
+        If Not IsColumnNull("ValorCorrecaoAtr_prcVenda") Then
             objInfo.ValorCorrecaoAtr_prcVenda = ValorCorrecaoAtr_prcVenda
         End If
 
-        If IsColumnNull("ValorJurosParc_prcVenda") Then
-            SetColumnNull("ValorJurosParc_prcVenda")
-        Else
+        If Not IsColumnNull("ValorJurosParc_prcVenda") Then
             objInfo.ValorJurosParc_prcVenda = ValorJurosParc_prcVenda
         End If
 
-        If IsColumnNull("ValorMulta_prcVenda") Then
-            SetColumnNull("ValorMulta_prcVenda")
-        Else
+        If Not IsColumnNull("ValorMulta_prcVenda") Then
             objInfo.ValorMulta_prcVenda = ValorMulta_prcVenda
         End If
 
-        If IsColumnNull("ValorJuros_prcVenda") Then
-            SetColumnNull("ValorJuros_prcVenda")
-        Else
+        If Not IsColumnNull("ValorJuros_prcVenda") Then
             objInfo.ValorJuros_prcVenda = ValorJuros_prcVenda
         End If
 
-        If IsColumnNull("ValorAcres_prcVenda") Then
-            SetColumnNull("ValorAcres_prcVenda")
-        Else
+        If Not IsColumnNull("ValorAcres_prcVenda") Then
             objInfo.ValorAcres_prcVenda = ValorAcres_prcVenda
         End If
 
-        If IsColumnNull("ValorDesconto_prcVenda") Then
-            SetColumnNull("ValorDesconto_prcVenda")
-        Else
+        If Not IsColumnNull("ValorDesconto_prcVenda") Then
             objInfo.ValorDesconto_prcVenda = ValorDesconto_prcVenda
         End If
 
-        If IsColumnNull("VlrDescAdiant_prcVenda") Then
-            SetColumnNull("VlrDescAdiant_prcVenda")
-        Else
+        If Not IsColumnNull("VlrDescAdiant_prcVenda") Then
             objInfo.VlrDescAdiant_prcVenda = VlrDescAdiant_prcVenda
         End If
 
-        If IsColumnNull("ValDescontoCusta_prc") Then
-            SetColumnNull("ValDescontoCusta_prc")
-        Else
+        If Not IsColumnNull("ValDescontoCusta_prc") Then
             objInfo.ValDescontoCusta_prc = ValDescontoCusta_prc
         End If
 
-        If IsColumnNull("ValDescontoImposto_prc") Then
-            SetColumnNull("ValDescontoImposto_prc")
-        Else
+        If Not IsColumnNull("ValDescontoImposto_prc") Then
             objInfo.ValDescontoImposto_prc = ValDescontoImposto_prc
         End If
 
-        If IsColumnNull("VlCorrecaoEmb_prcVenda") Then
-            SetColumnNull("VlCorrecaoEmb_prcVenda")
-        Else
+        If Not IsColumnNull("VlCorrecaoEmb_prcVenda") Then
             objInfo.VlCorrecaoEmb_prcVenda = VlCorrecaoEmb_prcVenda
         End If
 
-        If IsColumnNull("ValorResiduo_Prc") Then
-            SetColumnNull("ValorResiduo_Prc")
-        Else
+        If Not IsColumnNull("ValorResiduo_Prc") Then
             objInfo.ValorResiduo_Prc = ValorResiduo_Prc
         End If
 
-        If IsColumnNull("Valor_PrcVenda") Then
-            SetColumnNull("Valor_PrcVenda")
-        Else
+        If Not IsColumnNull("Valor_PrcVenda") Then
             objInfo.Valor_PrcVenda = Valor_PrcVenda
         End If
 
-        If IsColumnNull("Tipo_Prc") Then
-            SetColumnNull("Tipo_Prc")
-        Else
+        If Not IsColumnNull("Tipo_Prc") Then
             objInfo.Tipo_Prc = Tipo_Prc
         End If
 
-        If IsColumnNull("NumParc_prc") Then
-            SetColumnNull("NumParc_prc")
-        Else
+        If Not IsColumnNull("NumParc_prc") Then
             objInfo.NumParc_prc = NumParc_prc
         End If
 
-        If IsColumnNull("NumParcGer_prc") Then
-            SetColumnNull("NumParcGer_prc")
-        Else
+        If Not IsColumnNull("NumParcGer_prc") Then
             objInfo.NumParcGer_prc = NumParcGer_prc
         End If
 
-        If IsColumnNull("IdxReaj_Prc") Then
-            SetColumnNull("IdxReaj_Prc")
-        Else
+        If Not IsColumnNull("IdxReaj_Prc") Then
             objInfo.IdxReaj_Prc = IdxReaj_Prc
         End If
 
-        If IsColumnNull("Multa_ven") Then
-            SetColumnNull("Multa_ven")
-        Else
+        If Not IsColumnNull("Multa_ven") Then
             objInfo.Multa_ven = Multa_ven
         End If
 
-        If IsColumnNull("MultaFracionada_ven") Then
-            SetColumnNull("MultaFracionada_ven")
-        Else
+        If Not IsColumnNull("MultaFracionada_ven") Then
             objInfo.MultaFracionada_ven = MultaFracionada_ven
         End If
 
-        If IsColumnNull("Juros_ven") Then
-            SetColumnNull("Juros_ven")
-        Else
+        If Not IsColumnNull("Juros_ven") Then
             objInfo.Juros_ven = Juros_ven
         End If
 
-        If IsColumnNull("ComoParc_Prc") Then
-            SetColumnNull("ComoParc_Prc")
-        Else
+        If Not IsColumnNull("ComoParc_Prc") Then
             objInfo.ComoParc_Prc = ComoParc_Prc
         End If
 
-        If IsColumnNull("TotParc_Prc") Then
-            SetColumnNull("TotParc_Prc")
-        Else
+        If Not IsColumnNull("TotParc_Prc") Then
             objInfo.TotParc_Prc = TotParc_Prc
         End If
 
-        If IsColumnNull("ValorTaxaBol_Prc") Then
-            SetColumnNull("ValorTaxaBol_Prc")
-        Else
+        If Not IsColumnNull("ValorTaxaBol_Prc") Then
             objInfo.ValorTaxaBol_Prc = ValorTaxaBol_Prc
         End If
 
-        If IsColumnNull("JurosParc_Prc") Then
-            SetColumnNull("JurosParc_Prc")
-        Else
+        If Not IsColumnNull("JurosParc_Prc") Then
             objInfo.JurosParc_Prc = JurosParc_Prc
         End If
 
-        If IsColumnNull("AmortParc_Prc") Then
-            SetColumnNull("AmortParc_Prc")
-        Else
+        If Not IsColumnNull("AmortParc_Prc") Then
             objInfo.AmortParc_Prc = AmortParc_Prc
         End If
 
-        If IsColumnNull("GrupoIdx_Prc") Then
-            SetColumnNull("GrupoIdx_Prc")
-        Else
+        If Not IsColumnNull("GrupoIdx_Prc") Then
             objInfo.GrupoIdx_Prc = GrupoIdx_Prc
         End If
 
-        If IsColumnNull("Data_Prc") Then
-            SetColumnNull("Data_Prc")
-        Else
+        If Not IsColumnNull("Data_Prc") Then
             objInfo.Data_Prc = Data_Prc
         End If
 
-        If IsColumnNull("DataCad_ven") Then
-            SetColumnNull("DataCad_ven")
-        Else
+        If Not IsColumnNull("DataCad_ven") Then
             objInfo.DataCad_ven = DataCad_ven
         End If
 
-        If IsColumnNull("Data_ven") Then
-            SetColumnNull("Data_ven")
-        Else
+        If Not IsColumnNull("Data_ven") Then
             objInfo.Data_ven = Data_ven
         End If
 
-        If IsColumnNull("DataCancel_ven") Then
-            SetColumnNull("DataCancel_ven")
-        Else
+        If Not IsColumnNull("DataCancel_ven") Then
             objInfo.DataCancel_ven = DataCancel_ven
         End If
 
-        If IsColumnNull("DataCessao_ven") Then
-            SetColumnNull("DataCessao_ven")
-        Else
+        If Not IsColumnNull("DataCessao_ven") Then
             objInfo.DataCessao_ven = DataCessao_ven
         End If
 
-        If IsColumnNull("DtIdxParc_Prc") Then
-            SetColumnNull("DtIdxParc_Prc")
-        Else
+        If Not IsColumnNull("DtIdxParc_Prc") Then
             objInfo.DtIdxParc_Prc = DtIdxParc_Prc
         End If
 
-        If IsColumnNull("DtJurParc_Prc") Then
-            SetColumnNull("DtJurParc_Prc")
-        Else
+        If Not IsColumnNull("DtJurParc_Prc") Then
             objInfo.DtJurParc_Prc = DtJurParc_Prc
         End If
 
-        If IsColumnNull("DataPror_prc") Then
-            SetColumnNull("DataPror_prc")
-        Else
+        If Not IsColumnNull("DataPror_prc") Then
             objInfo.DataPror_prc = DataPror_prc
         End If
 
-        If IsColumnNull("DtParc_Prc") Then
-            SetColumnNull("DtParc_Prc")
-        Else
+        If Not IsColumnNull("DtParc_Prc") Then
             objInfo.DtParc_Prc = DtParc_Prc
         End If
 
-        If IsColumnNull("BegEndParc_Prc") Then
-            SetColumnNull("BegEndParc_Prc")
-        Else
+        If Not IsColumnNull("BegEndParc_Prc") Then
             objInfo.BegEndParc_Prc = BegEndParc_Prc
         End If
 
-        If IsColumnNull("CobrarMulta_prc") Then
-            SetColumnNull("CobrarMulta_prc")
-        Else
+        If Not IsColumnNull("CobrarMulta_prc") Then
             objInfo.CobrarMulta_prc = CobrarMulta_prc
         End If
 
-        If IsColumnNull("CobrarCorrecao_prc") Then
-            SetColumnNull("CobrarCorrecao_prc")
-        Else
+        If Not IsColumnNull("CobrarCorrecao_prc") Then
             objInfo.CobrarCorrecao_prc = CobrarCorrecao_prc
         End If
 
-        If IsColumnNull("CobrarJurosAtr_prc") Then
-            SetColumnNull("CobrarJurosAtr_prc")
-        Else
+        If Not IsColumnNull("CobrarJurosAtr_prc") Then
             objInfo.CobrarJurosAtr_prc = CobrarJurosAtr_prc
         End If
 
-        If IsColumnNull("ValPrincipalReal_PrcVenda") Then
-            SetColumnNull("ValPrincipalReal_PrcVenda")
-        Else
+        If Not IsColumnNull("ValPrincipalReal_PrcVenda") Then
             objInfo.ValPrincipalReal_PrcVenda = ValPrincipalReal_PrcVenda
         End If
 
-        If IsColumnNull("ValJurosReal_PrcVenda") Then
-            SetColumnNull("ValJurosReal_PrcVenda")
-        Else
+        If Not IsColumnNull("ValJurosReal_PrcVenda") Then
             objInfo.ValJurosReal_PrcVenda = ValJurosReal_PrcVenda
         End If
 
@@ -378,258 +294,174 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
         objInfo.NomeCliente_ven = NomeCliente_ven
         objInfo.Calculado_ven = Calculado_ven
 
-        If IsColumnNull("TIPO_ven") Then
-            SetColumnNull("TIPO_ven")
-        Else
+        If Not IsColumnNull("TIPO_ven") Then
             objInfo.TIPO_ven = TIPO_ven
         End If
 
-        If IsColumnNull("Cap_Prc") Then
-            SetColumnNull("Cap_Prc")
-        Else
+        If Not IsColumnNull("Cap_Prc") Then
             objInfo.Cap_Prc = Cap_Prc
         End If
 
-        If IsColumnNull("CapCorrecaoAtr_Prc") Then
-            SetColumnNull("CapCorrecaoAtr_Prc")
-        Else
+        If Not IsColumnNull("CapCorrecaoAtr_Prc") Then
             objInfo.CapCorrecaoAtr_Prc = CapCorrecaoAtr_Prc
         End If
 
-        If IsColumnNull("CapJuros_Prc") Then
-            SetColumnNull("CapJuros_Prc")
-        Else
+        If Not IsColumnNull("CapJuros_Prc") Then
             objInfo.CapJuros_Prc = CapJuros_Prc
         End If
 
-        If IsColumnNull("CapCorrecao_Prc") Then
-            SetColumnNull("CapCorrecao_Prc")
-        Else
+        If Not IsColumnNull("CapCorrecao_Prc") Then
             objInfo.CapCorrecao_Prc = CapCorrecao_Prc
         End If
 
-        If IsColumnNull("CapMulta_Prc") Then
-            SetColumnNull("CapMulta_Prc")
-        Else
+        If Not IsColumnNull("CapMulta_Prc") Then
             objInfo.CapMulta_Prc = CapMulta_Prc
         End If
 
-        If IsColumnNull("CapJurosAtr_Prc") Then
-            SetColumnNull("CapJurosAtr_Prc")
-        Else
+        If Not IsColumnNull("CapJurosAtr_Prc") Then
             objInfo.CapJurosAtr_Prc = CapJurosAtr_Prc
         End If
 
-        If IsColumnNull("CapAcrescimo_Prc") Then
-            SetColumnNull("CapAcrescimo_Prc")
-        Else
+        If Not IsColumnNull("CapAcrescimo_Prc") Then
             objInfo.CapAcrescimo_Prc = CapAcrescimo_Prc
         End If
 
-        If IsColumnNull("CapDesconto_Prc") Then
-            SetColumnNull("CapDesconto_Prc")
-        Else
+        If Not IsColumnNull("CapDesconto_Prc") Then
             objInfo.CapDesconto_Prc = CapDesconto_Prc
         End If
 
-        If IsColumnNull("CapDescontoAntec_Prc") Then
-            SetColumnNull("CapDescontoAntec_Prc")
-        Else
+        If Not IsColumnNull("CapDescontoAntec_Prc") Then
             objInfo.CapDescontoAntec_Prc = CapDescontoAntec_Prc
         End If
 
-        If IsColumnNull("CapTaxaBol_prc") Then
-            SetColumnNull("CapTaxaBol_prc")
-        Else
+        If Not IsColumnNull("CapTaxaBol_prc") Then
             objInfo.CapTaxaBol_prc = CapTaxaBol_prc
         End If
 
-        If IsColumnNull("CapDescontoCusta_prc") Then
-            SetColumnNull("CapDescontoCusta_prc")
-        Else
+        If Not IsColumnNull("CapDescontoCusta_prc") Then
             objInfo.CapDescontoCusta_prc = CapDescontoCusta_prc
         End If
 
-        If IsColumnNull("ObraFiscal_Ven") Then
-            SetColumnNull("ObraFiscal_Ven")
-        Else
+        If Not IsColumnNull("ObraFiscal_Ven") Then
             objInfo.ObraFiscal_Ven = ObraFiscal_Ven
         End If
 
-        If IsColumnNull("ValorTot_Ven") Then
-            SetColumnNull("ValorTot_Ven")
-        Else
+        If Not IsColumnNull("ValorTot_Ven") Then
             objInfo.ValorTot_Ven = ValorTot_Ven
         End If
 
-        If IsColumnNull("VlrVendLiq_Ven") Then
-            SetColumnNull("VlrVendLiq_Ven")
-        Else
+        If Not IsColumnNull("VlrVendLiq_Ven") Then
             objInfo.VlrVendLiq_Ven = VlrVendLiq_Ven
         End If
 
-        If IsColumnNull("ValorDeposito_Venda") Then
-            SetColumnNull("ValorDeposito_Venda")
-        Else
+        If Not IsColumnNull("ValorDeposito_Venda") Then
             objInfo.ValorDeposito_Venda = ValorDeposito_Venda
         End If
 
-        If IsColumnNull("AntecipaJurosLinear_ven") Then
-            SetColumnNull("AntecipaJurosLinear_ven")
-        Else
+        If Not IsColumnNull("AntecipaJurosLinear_ven") Then
             objInfo.AntecipaJurosLinear_ven = AntecipaJurosLinear_ven
         End If
 
-        If IsColumnNull("PeriodoMesReajuste_ven") Then
-            SetColumnNull("PeriodoMesReajuste_ven")
-        Else
+        If Not IsColumnNull("PeriodoMesReajuste_ven") Then
             objInfo.PeriodoMesReajuste_ven = PeriodoMesReajuste_ven
         End If
 
-        If IsColumnNull("ZerarCorrecaoNegativa_ven") Then
-            SetColumnNull("ZerarCorrecaoNegativa_ven")
-        Else
+        If Not IsColumnNull("ZerarCorrecaoNegativa_ven") Then
             objInfo.ZerarCorrecaoNegativa_ven = ZerarCorrecaoNegativa_ven
         End If
 
-        If IsColumnNull("JuroAtrasoMensal_ven") Then
-            SetColumnNull("JuroAtrasoMensal_ven")
-        Else
+        If Not IsColumnNull("JuroAtrasoMensal_ven") Then
             objInfo.JuroAtrasoMensal_ven = JuroAtrasoMensal_ven
         End If
 
-        If IsColumnNull("CapRepasse_Prc") Then
-            SetColumnNull("CapRepasse_Prc")
-        Else
+        If Not IsColumnNull("CapRepasse_Prc") Then
             objInfo.CapRepasse_Prc = CapRepasse_Prc
         End If
 
-        If IsColumnNull("CorrecaoCrescente_ven") Then
-            SetColumnNull("CorrecaoCrescente_ven")
-        Else
+        If Not IsColumnNull("CorrecaoCrescente_ven") Then
             objInfo.CorrecaoCrescente_ven = CorrecaoCrescente_ven
         End If
 
-        If IsColumnNull("Data_Dep") Then
-            SetColumnNull("Data_Dep")
-        Else
+        If Not IsColumnNull("Data_Dep") Then
             objInfo.Data_Dep = Data_Dep
         End If
 
-        If IsColumnNull("SPEDPisCofins_ven") Then
-            SetColumnNull("SPEDPisCofins_ven")
-        Else
+        If Not IsColumnNull("SPEDPisCofins_ven") Then
             objInfo.SPEDPisCofins_ven = SPEDPisCofins_ven
         End If
 
-        If IsColumnNull("ValProvisaoCurto_Ven") Then
-            SetColumnNull("ValProvisaoCurto_Ven")
-        Else
+        If Not IsColumnNull("ValProvisaoCurto_Ven") Then
             objInfo.ValProvisaoCurto_Ven = ValProvisaoCurto_Ven
         End If
 
-        If IsColumnNull("ValProvisaoLongo_Ven") Then
-            SetColumnNull("ValProvisaoLongo_Ven")
-        Else
+        If Not IsColumnNull("ValProvisaoLongo_Ven") Then
             objInfo.ValProvisaoLongo_Ven = ValProvisaoLongo_Ven
         End If
 
         ' This field is copied unconditionally, unlike the columns around it.
         objInfo.CorrecaoAtrasoPerson_ven = CorrecaoAtrasoPerson_ven
 
-        If IsColumnNull("VlrPrincipal_PrcVenda") Then
-            SetColumnNull("VlrPrincipal_PrcVenda")
-        Else
+        If Not IsColumnNull("VlrPrincipal_PrcVenda") Then
             objInfo.VlrPrincipal_PrcVenda = VlrPrincipal_PrcVenda
         End If
 
-        If IsColumnNull("PorcSegJuros_prc") Then
-            SetColumnNull("PorcSegJuros_prc")
-        Else
+        If Not IsColumnNull("PorcSegJuros_prc") Then
             objInfo.PorcSegJuros_prc = PorcSegJuros_prc
         End If
 
-        If IsColumnNull("DataSegJuros_prc") Then
-            SetColumnNull("DataSegJuros_prc")
-        Else
+        If Not IsColumnNull("DataSegJuros_prc") Then
             objInfo.DataSegJuros_prc = DataSegJuros_prc
         End If
 
-        If IsColumnNull("CarenciaAtraso_prc") Then
-            SetColumnNull("CarenciaAtraso_prc")
-        Else
+        If Not IsColumnNull("CarenciaAtraso_prc") Then
             objInfo.CarenciaAtraso_prc = CarenciaAtraso_prc
         End If
 
-        If IsColumnNull("CarenciaAtrasoCorrecao_prc") Then
-            SetColumnNull("CarenciaAtrasoCorrecao_prc")
-        Else
+        If Not IsColumnNull("CarenciaAtrasoCorrecao_prc") Then
             objInfo.CarenciaAtrasoCorrecao_prc = CarenciaAtrasoCorrecao_prc
         End If
 
-        If IsColumnNull("CobrarJurosProRata_prc") Then
-            SetColumnNull("CobrarJurosProRata_prc")
-        Else
+        If Not IsColumnNull("CobrarJurosProRata_prc") Then
             objInfo.CobrarJurosProRata_prc = CobrarJurosProRata_prc
         End If
 
-        If IsColumnNull("CobrarJurosProRataPrimeiroMes_prc") Then
-            SetColumnNull("CobrarJurosProRataPrimeiroMes_prc")
-        Else
+        If Not IsColumnNull("CobrarJurosProRataPrimeiroMes_prc") Then
             objInfo.CobrarJurosProRataPrimeiroMes_prc = CobrarJurosProRataPrimeiroMes_prc
         End If
 
-        If IsColumnNull("StatusVenda_ven") Then
-            SetColumnNull("StatusVenda_ven")
-        Else
+        If Not IsColumnNull("StatusVenda_ven") Then
             objInfo.StatusVenda_ven = StatusVenda_ven
         End If
 
-        If IsColumnNull("JurosAnual_ven") Then
-            SetColumnNull("JurosAnual_ven")
-        Else
+        If Not IsColumnNull("JurosAnual_ven") Then
             objInfo.JurosAnual_ven = JurosAnual_ven
         End If
 
-        If IsColumnNull("PeriodoMesJuros_ven") Then
-            SetColumnNull("PeriodoMesJuros_ven")
-        Else
+        If Not IsColumnNull("PeriodoMesJuros_ven") Then
             objInfo.PeriodoMesJuros_ven = PeriodoMesJuros_ven
         End If
 
-        If IsColumnNull("ParcelaReceberExcluidaVendaCancelada_prc") Then
-            SetColumnNull("ParcelaReceberExcluidaVendaCancelada_prc")
-        Else
+        If Not IsColumnNull("ParcelaReceberExcluidaVendaCancelada_prc") Then
             objInfo.ParcelaReceberExcluidaVendaCancelada_prc = ParcelaReceberExcluidaVendaCancelada_prc
         End If
 
-        If IsColumnNull("VlrDistDescAntecipAVP") Then
-            SetColumnNull("VlrDistDescAntecipAVP")
-        Else
+        If Not IsColumnNull("VlrDistDescAntecipAVP") Then
             objInfo.VlrDistDescAntecipAVP = VlrDistDescAntecipAVP
         End If
 
-        If IsColumnNull("DataProrrogacao_Prc") Then
-            SetColumnNull("DataProrrogacao_Prc")
-        Else
+        If Not IsColumnNull("DataProrrogacao_Prc") Then
             objInfo.DataProrrogacao_Prc = DataProrrogacao_Prc
         End If
 
-        If IsColumnNull("NumCtp_Prc") Then
-            SetColumnNull("NumCtp_Prc")
-        Else
+        If Not IsColumnNull("NumCtp_Prc") Then
             objInfo.NumCtp_Prc = NumCtp_Prc
         End If
 
-        If IsColumnNull("DataCad_Prc") Then
-            SetColumnNull("DataCad_Prc")
-        Else
+        If Not IsColumnNull("DataCad_Prc") Then
             objInfo.DataCad_Prc = DataCad_Prc
         End If
 
-        If IsColumnNull("DataIniPeriodoAluguel_Prc") Then
-            SetColumnNull("DataIniPeriodoAluguel_Prc")
-        Else
+        If Not IsColumnNull("DataIniPeriodoAluguel_Prc") Then
             objInfo.DataIniPeriodoAluguel_Prc = DataIniPeriodoAluguel_Prc
         End If
 

@@ -20,195 +20,122 @@ Partial Public MustInherit Class _Recebidas
             objRecebidas.ParcType_Rec = Me.ParcType_Rec
             objRecebidas.Tipo_Rec = Me.Tipo_Rec
             objRecebidas.NumParcGer_Rec = Me.NumParcGer_Rec
-            ' When a column is null, SetColumnNull is called on this entity, not on objRecebidas.
-            ' The matching member of the returned object therefore keeps whatever value New
-            ' RecebidasInfo gave it. Every IsColumnNull/SetColumnNull pair below works the same
-            ' way, and the string passed must match the column name exactly.
-            If IsColumnNull("NumReceb_Rec") Then
-                SetColumnNull("NumReceb_Rec")
-            Else
+            ' When a column is null, the matching member of the returned object keeps whatever
+            ' value New RecebidasInfo gave it. Every IsColumnNull check below works the same way,
+            ' and the string passed must match the column name exactly.
+            If Not IsColumnNull("NumReceb_Rec") Then
                 objRecebidas.NumReceb_Rec = Me.NumReceb_Rec
             End If
-            If IsColumnNull("Data_Rec") Then
-                SetColumnNull("Data_Rec")
-            Else
+            If Not IsColumnNull("Data_Rec") Then
                 objRecebidas.Data_Rec = Me.Data_Rec
             End If
-            If IsColumnNull("PorcentVl_Rec") Then
-                SetColumnNull("PorcentVl_Rec")
-            Else
+            If Not IsColumnNull("PorcentVl_Rec") Then
                 objRecebidas.PorcentVl_Rec = Me.PorcentVl_Rec
             End If
-            If IsColumnNull("Valor_Rec") Then
-                SetColumnNull("Valor_Rec")
-            Else
+            If Not IsColumnNull("Valor_Rec") Then
                 objRecebidas.Valor_Rec = Me.Valor_Rec
             End If
-            If IsColumnNull("ValorConf_Rec") Then
-                SetColumnNull("ValorConf_Rec")
-            Else
+            If Not IsColumnNull("ValorConf_Rec") Then
                 objRecebidas.ValorConf_Rec = Me.ValorConf_Rec
             End If
-            If IsColumnNull("VlCorrecao_Rec") Then
-                SetColumnNull("VlCorrecao_Rec")
-            Else
+            If Not IsColumnNull("VlCorrecao_Rec") Then
                 objRecebidas.VlCorrecao_Rec = Me.VlCorrecao_Rec
             End If
-            If IsColumnNull("VlCorrecaoConf_Rec") Then
-                SetColumnNull("VlCorrecaoConf_Rec")
-            Else
+            If Not IsColumnNull("VlCorrecaoConf_Rec") Then
                 objRecebidas.VlCorrecaoConf_Rec = Me.VlCorrecaoConf_Rec
             End If
-            If IsColumnNull("VlMulta_Rec") Then
-                SetColumnNull("VlMulta_Rec")
-            Else
+            If Not IsColumnNull("VlMulta_Rec") Then
                 objRecebidas.VlMulta_Rec = Me.VlMulta_Rec
             End If
-            If IsColumnNull("VlMultaConf_Rec") Then
-                SetColumnNull("VlMultaConf_Rec")
-            Else
+            If Not IsColumnNull("VlMultaConf_Rec") Then
                 objRecebidas.VlMultaConf_Rec = Me.VlMultaConf_Rec
             End If
-            If IsColumnNull("VlJurosParc_Rec") Then
-                SetColumnNull("VlJurosParc_Rec")
-            Else
+            If Not IsColumnNull("VlJurosParc_Rec") Then
                 objRecebidas.VlJurosParc_Rec = Me.VlJurosParc_Rec
             End If
-            If IsColumnNull("VlJurosParcConf_Rec") Then
-                SetColumnNull("VlJurosParcConf_Rec")
-            Else
+            If Not IsColumnNull("VlJurosParcConf_Rec") Then
                 objRecebidas.VlJurosParcConf_Rec = Me.VlJurosParcConf_Rec
             End If
-            If IsColumnNull("VlJuros_Rec") Then
-                SetColumnNull("VlJuros_Rec")
-            Else
+            If Not IsColumnNull("VlJuros_Rec") Then
                 objRecebidas.VlJuros_Rec = Me.VlJuros_Rec
             End If
-            If IsColumnNull("VlJurosConf_Rec") Then
-                SetColumnNull("VlJurosConf_Rec")
-            Else
+            If Not IsColumnNull("VlJurosConf_Rec") Then
                 objRecebidas.VlJurosConf_Rec = Me.VlJurosConf_Rec
             End If
-            If IsColumnNull("VlDesconto_Rec") Then
-                SetColumnNull("VlDesconto_Rec")
-            Else
+            If Not IsColumnNull("VlDesconto_Rec") Then
                 objRecebidas.VlDesconto_Rec = Me.VlDesconto_Rec
             End If
-            If IsColumnNull("VlDescontoConf_Rec") Then
-                SetColumnNull("VlDescontoConf_Rec")
-            Else
+            If Not IsColumnNull("VlDescontoConf_Rec") Then
                 objRecebidas.VlDescontoConf_Rec = Me.VlDescontoConf_Rec
             End If
-            If IsColumnNull("VlAcresConf_Rec") Then
-                SetColumnNull("VlAcresConf_Rec")
-            Else
+            If Not IsColumnNull("VlAcresConf_Rec") Then
                 objRecebidas.VlAcresConf_Rec = Me.VlAcresConf_Rec
             End If
-            If IsColumnNull("VlAcres_Rec") Then
-                SetColumnNull("VlAcres_Rec")
-            Else
+            If Not IsColumnNull("VlAcres_Rec") Then
                 objRecebidas.VlAcres_Rec = Me.VlAcres_Rec
             End If
-            If IsColumnNull("Status_Rec") Then
-                SetColumnNull("Status_Rec")
-            Else
+            If Not IsColumnNull("Status_Rec") Then
                 objRecebidas.Status_Rec = Me.Status_Rec
             End If
-            If IsColumnNull("User_Rec") Then
-                SetColumnNull("User_Rec")
-            Else
+            If Not IsColumnNull("User_Rec") Then
                 objRecebidas.User_Rec = Me.User_Rec
             End If
-            If IsColumnNull("UserDesc_Rec") Then
-                SetColumnNull("UserDesc_Rec")
-            Else
+            If Not IsColumnNull("UserDesc_Rec") Then
                 objRecebidas.UserDesc_Rec = Me.UserDesc_Rec
             End If
-            If IsColumnNull("OrigParc_Rec") Then
-                SetColumnNull("OrigParc_Rec")
-            Else
+            If Not IsColumnNull("OrigParc_Rec") Then
                 objRecebidas.OrigParc_Rec = Me.OrigParc_Rec
             End If
-            If IsColumnNull("DataVenci_Rec") Then
-                SetColumnNull("DataVenci_Rec")
-            Else
+            If Not IsColumnNull("DataVenci_Rec") Then
                 objRecebidas.DataVenci_Rec = Me.DataVenci_Rec
             End If
-            If IsColumnNull("Cliente_Rec") Then
-                SetColumnNull("Cliente_Rec")
-            Else
+            If Not IsColumnNull("Cliente_Rec") Then
                 objRecebidas.Cliente_Rec = Me.Cliente_Rec
             End If
             ' EParte_Rec sits between guarded columns but is copied without a null test. If it is
             ' moved into a guarded block, or a guard is added, then a null no longer reaches the
             ' property getter.
             objRecebidas.EParte_Rec = Me.EParte_Rec
-            If IsColumnNull("JurosParc_Rec") Then
-                SetColumnNull("JurosParc_Rec")
-            Else
+            If Not IsColumnNull("JurosParc_Rec") Then
                 objRecebidas.JurosParc_Rec = Me.JurosParc_Rec
             End If
-            If IsColumnNull("ComoParc_Rec") Then
-                SetColumnNull("ComoParc_Rec")
-            Else
+            If Not IsColumnNull("ComoParc_Rec") Then
                 objRecebidas.ComoParc_Rec = Me.ComoParc_Rec
             End If
-            If IsColumnNull("IdxReaj_Rec") Then
-                SetColumnNull("IdxReaj_Rec")
-            Else
+            If Not IsColumnNull("IdxReaj_Rec") Then
                 objRecebidas.IdxReaj_Rec = Me.IdxReaj_Rec
             End If
-            If IsColumnNull("AmortParc_Rec") Then
-                SetColumnNull("AmortParc_Rec")
-            Else
+            If Not IsColumnNull("AmortParc_Rec") Then
                 objRecebidas.AmortParc_Rec = Me.AmortParc_Rec
             End If
-            If IsColumnNull("BegEndParc_Rec") Then
-                SetColumnNull("BegEndParc_Rec")
-            Else
+            If Not IsColumnNull("BegEndParc_Rec") Then
                 objRecebidas.BegEndParc_Rec = Me.BegEndParc_Rec
             End If
-            If IsColumnNull("DtIdxParc_Rec") Then
-                SetColumnNull("DtIdxParc_Rec")
-            Else
+            If Not IsColumnNull("DtIdxParc_Rec") Then
                 objRecebidas.DtIdxParc_Rec = Me.DtIdxParc_Rec
             End If
-            If IsColumnNull("DtJurParc_Rec") Then
-                SetColumnNull("DtJurParc_Rec")
-            Else
+            If Not IsColumnNull("DtJurParc_Rec") Then
                 objRecebidas.DtJurParc_Rec = Me.DtJurParc_Rec
             End If
-            If IsColumnNull("Cap_Rec") Then
-                SetColumnNull("Cap_Rec")
-            Else
+            If Not IsColumnNull("Cap_Rec") Then
                 objRecebidas.Cap_Rec = Me.Cap_Rec
             End If
-            If IsColumnNull("TotParc_Rec") Then
-                SetColumnNull("TotParc_Rec")
-            Else
+            If Not IsColumnNull("TotParc_Rec") Then
                 objRecebidas.TotParc_Rec = Me.TotParc_Rec
             End If
-            If IsColumnNull("DtParc_Rec") Then
-                SetColumnNull("DtParc_Rec")
-            Else
+            If Not IsColumnNull("DtParc_Rec") Then
                 objRecebidas.DtParc_Rec = Me.DtParc_Rec
             End If
-            If IsColumnNull("ValorResiduo_Rec") Then
-                SetColumnNull("ValorResiduo_Rec")
-            Else
+            If Not IsColumnNull("ValorResiduo_Rec") Then
                 objRecebidas.ValorResiduo_Rec = Me.ValorResiduo_Rec
             End If
             ' GrupoIdx_Rec is unguarded, while its neighbour GrupoParc_Rec on the next block is
             ' guarded. Check each column's own guard before reordering or merging these lines.
             objRecebidas.GrupoIdx_Rec = Me.GrupoIdx_Rec
-            If IsColumnNull("GrupoParc_Rec") Then
-                SetColumnNull("GrupoParc_Rec")
-            Else
+            If Not IsColumnNull("GrupoParc_Rec") Then
                 objRecebidas.GrupoParc_Rec = Me.GrupoParc_Rec
             End If
-            If IsColumnNull("DtCalReaj_Rec") Then
-                SetColumnNull("DtCalReaj_Rec")
-            Else
+            If Not IsColumnNull("DtCalReaj_Rec") Then
                 objRecebidas.DtCalReaj_Rec = Me.DtCalReaj_Rec
             End If
             ' The value and caption columns from here through CapDesconto_Rec are copied without
@@ -223,9 +150,7 @@ Partial Public MustInherit Class _Recebidas
             objRecebidas.CapJurosAtr_Rec = Me.CapJurosAtr_Rec
             objRecebidas.CapAcrescimo_Rec = Me.CapAcrescimo_Rec
             objRecebidas.CapDesconto_Rec = Me.CapDesconto_Rec
-            If IsColumnNull("Anexos_Rec") Then
-                SetColumnNull("Anexos_Rec")
-            Else
+            If Not IsColumnNull("Anexos_Rec") Then
                 objRecebidas.Anexos_Rec = Me.Anexos_Rec
             End If
             ' CapDescontoAntec_Rec and the four Emb value columns after it are unguarded. The
@@ -235,30 +160,22 @@ Partial Public MustInherit Class _Recebidas
             objRecebidas.VlJurosParcEmbConf_Rec = Me.VlJurosParcEmbConf_Rec
             objRecebidas.VlCorrecaoEmb_Rec = Me.VlCorrecaoEmb_Rec
             objRecebidas.VlCorrecaoEmbConf_Rec = Me.VlCorrecaoEmbConf_Rec
-            If IsColumnNull("CapTaxaBol_Rec") Then
-                SetColumnNull("CapTaxaBol_Rec")
-            Else
+            If Not IsColumnNull("CapTaxaBol_Rec") Then
                 objRecebidas.CapTaxaBol_Rec = Me.CapTaxaBol_Rec
             End If
             ' VlTaxaBol_Rec and VlTaxaBolConf_Rec are copied directly, even though the caption
             ' column CapTaxaBol_Rec just above is guarded.
             objRecebidas.VlTaxaBol_Rec = Me.VlTaxaBol_Rec
             objRecebidas.VlTaxaBolConf_Rec = Me.VlTaxaBolConf_Rec
-            If IsColumnNull("NumCtp_Rec") Then
-                SetColumnNull("NumCtp_Rec")
-            Else
+            If Not IsColumnNull("NumCtp_Rec") Then
                 objRecebidas.NumCtp_Rec = Me.NumCtp_Rec
             End If
-            If IsColumnNull("OrigemCusta_Rec") Then
-                SetColumnNull("OrigemCusta_Rec")
-            Else
+            If Not IsColumnNull("OrigemCusta_Rec") Then
                 objRecebidas.OrigemCusta_Rec = Me.OrigemCusta_Rec
             End If
             ' Of the Cobrar* flags, only CobrarMulta_rec has a null test. The lines that follow
             ' copy the rest without one.
-            If IsColumnNull("CobrarMulta_rec") Then
-                SetColumnNull("CobrarMulta_rec")
-            Else
+            If Not IsColumnNull("CobrarMulta_rec") Then
                 objRecebidas.CobrarMulta_rec = Me.CobrarMulta_rec
             End If
             ' This run through DtJurosComJuros_Rec is copied with no IsColumnNull checks. Their
@@ -277,42 +194,28 @@ Partial Public MustInherit Class _Recebidas
             objRecebidas.TotParcGrupo_rec = Me.TotParcGrupo_rec
             objRecebidas.DataCad_Rec = Me.DataCad_Rec
             objRecebidas.DtJurosComJuros_Rec = Me.DtJurosComJuros_Rec
-            If IsColumnNull("Obs_rec") Then
-                SetColumnNull("Obs_rec")
-            Else
+            If Not IsColumnNull("Obs_rec") Then
                 objRecebidas.Obs_rec = Me.Obs_rec
             End If
-            If IsColumnNull("DataIniPeriodoAluguel_rec") Then
-                SetColumnNull("DataIniPeriodoAluguel_rec")
-            Else
+            If Not IsColumnNull("DataIniPeriodoAluguel_rec") Then
                 objRecebidas.DataIniPeriodoAluguel_rec = Me.DataIniPeriodoAluguel_rec
             End If
             ' CapRepasse_Rec is unguarded, between the guarded blocks for
             ' DataIniPeriodoAluguel_rec and NumeroBanco_rec.
             objRecebidas.CapRepasse_Rec = Me.CapRepasse_Rec
-            If IsColumnNull("NumeroBanco_rec") Then
-                SetColumnNull("NumeroBanco_rec")
-            Else
+            If Not IsColumnNull("NumeroBanco_rec") Then
                 objRecebidas.NumeroBanco_rec = Me.NumeroBanco_rec
             End If
-            If IsColumnNull("ContaBanco_rec") Then
-                SetColumnNull("ContaBanco_rec")
-            Else
+            If Not IsColumnNull("ContaBanco_rec") Then
                 objRecebidas.ContaBanco_rec = Me.ContaBanco_rec
             End If
-            If IsColumnNull("NumPcb_rec") Then
-                SetColumnNull("NumPcb_rec")
-            Else
+            If Not IsColumnNull("NumPcb_rec") Then
                 objRecebidas.NumPcb_rec = Me.NumPcb_rec
             End If
-            If IsColumnNull("DataSegJuros_rec") Then
-                SetColumnNull("DataSegJuros_rec")
-            Else
+            If Not IsColumnNull("DataSegJuros_rec") Then
                 objRecebidas.DataSegJuros_rec = Me.DataSegJuros_rec
             End If
-            If IsColumnNull("PorcSegJuros_rec") Then
-                SetColumnNull("PorcSegJuros_rec")
-            Else
+            If Not IsColumnNull("PorcSegJuros_rec") Then
                 objRecebidas.PorcSegJuros_rec = Me.PorcSegJuros_rec
             End If
             ' The Carencia* and CobrarJurosProRata_rec columns are copied directly, unlike the
@@ -320,9 +223,7 @@ Partial Public MustInherit Class _Recebidas
             objRecebidas.CarenciaAtraso_rec = Me.CarenciaAtraso_rec
             objRecebidas.CarenciaAtrasoCorrecao_rec = Me.CarenciaAtrasoCorrecao_rec
             objRecebidas.CobrarJurosProRata_rec = Me.CobrarJurosProRata_rec
-            If IsColumnNull("TipoSeguro_rec") Then
-                SetColumnNull("TipoSeguro_rec")
-            Else
+            If Not IsColumnNull("TipoSeguro_rec") Then
                 objRecebidas.TipoSeguro_rec = Me.TipoSeguro_rec
             End If
             ' The two Price value columns and the first-month pro rata flag are copied without
@@ -330,18 +231,14 @@ Partial Public MustInherit Class _Recebidas
             objRecebidas.ValorPrincipalPrice_rec = Me.ValorPrincipalPrice_rec
             objRecebidas.ValorJurosPrice_rec = Me.ValorJurosPrice_rec
             objRecebidas.CobrarJurosProRataPrimeiroMes_rec = Me.CobrarJurosProRataPrimeiroMes_rec
-            If IsColumnNull("CapDescontoCondicional_rec") Then
-                SetColumnNull("CapDescontoCondicional_rec")
-            Else
+            If Not IsColumnNull("CapDescontoCondicional_rec") Then
                 objRecebidas.CapDescontoCondicional_rec = Me.CapDescontoCondicional_rec
             End If
             ' The conditional discount values are unguarded, while their caption
             ' CapDescontoCondicional_rec above is guarded.
             objRecebidas.ValDescontoCondicional_rec = Me.ValDescontoCondicional_rec
             objRecebidas.ValDescontoCondicionalConf_rec = Me.ValDescontoCondicionalConf_rec
-            If IsColumnNull("NumMdrPreferencial_rec") Then
-                SetColumnNull("NumMdrPreferencial_rec")
-            Else
+            If Not IsColumnNull("NumMdrPreferencial_rec") Then
                 objRecebidas.NumMdrPreferencial_rec = Me.NumMdrPreferencial_rec
             End If
         End If

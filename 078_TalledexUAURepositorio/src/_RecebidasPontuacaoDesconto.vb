@@ -1924,10 +1924,7 @@ Public MustInherit Class _RecebidasPontuacaoDesconto
 
             objRecebidasPontuacaoDescontoInfo.NumParcGer_rpd = NumParcGer_rpd
             ' When GrupoDesconto_rpd is null, the info object keeps its default for that field.
-            ' The SetColumnNull call marks the entity's current row, not the info object.
-            If IsColumnNull("GrupoDesconto_rpd") = True Then
-                Me.SetColumnNull("GrupoDesconto_rpd")
-            Else
+            If Not IsColumnNull("GrupoDesconto_rpd") Then
                 objRecebidasPontuacaoDescontoInfo.GrupoDesconto_rpd = GrupoDesconto_rpd
             End If
 

@@ -274,69 +274,47 @@ Partial Public MustInherit Class _ReconhecimentoControleFinanceiro
 			objReconhecimentoControleFinanceiroInfo.EntSaiEs_rcf = Me.EntSaiEs_rcf
 			objReconhecimentoControleFinanceiroInfo.ControleFinanceiroReconhecido_rcf = Me.ControleFinanceiroReconhecido_rcf
 			' A NULL column is left unset on the Info rather than copied as a typed default.
-			If Me.IsColumnNull("NumRJO_rcf") Then
-				Me.SetColumnNull("NumRJO_rcf")
-			Else
+			If Not Me.IsColumnNull("NumRJO_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.NumRJO_rcf = Me.NumRJO_rcf
 			End If
 
-			If Me.IsColumnNull("VendaParcelaGerada_rcf") Then
-				Me.SetColumnNull("VendaParcelaGerada_rcf")
-			Else
+			If Not Me.IsColumnNull("VendaParcelaGerada_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.VendaParcelaGerada_rcf = Me.VendaParcelaGerada_rcf
 			End If
 
-			If Me.IsColumnNull("EmpVendaOrigem_rcf") Then
-				Me.SetColumnNull("EmpVendaOrigem_rcf")
-			Else
+			If Not Me.IsColumnNull("EmpVendaOrigem_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.EmpVendaOrigem_rcf = Me.EmpVendaOrigem_rcf
 			End If
 
-			If Me.IsColumnNull("ObraVendaOrigem_rcf") Then
-				Me.SetColumnNull("ObraVendaOrigem_rcf")
-			Else
+			If Not Me.IsColumnNull("ObraVendaOrigem_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.ObraVendaOrigem_rcf = Me.ObraVendaOrigem_rcf
 			End If
 
-			If Me.IsColumnNull("NumVendaOrigem_rcf") Then
-				Me.SetColumnNull("NumVendaOrigem_rcf")
-			Else
+			If Not Me.IsColumnNull("NumVendaOrigem_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.NumVendaOrigem_rcf = Me.NumVendaOrigem_rcf
 			End If
 
-			If Me.IsColumnNull("EmpVendaGerada_rcf") Then
-				Me.SetColumnNull("EmpVendaGerada_rcf")
-			Else
+			If Not Me.IsColumnNull("EmpVendaGerada_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.EmpVendaGerada_rcf = Me.EmpVendaGerada_rcf
 			End If
 
-			If Me.IsColumnNull("ObraVendaGerada_rcf") Then
-				Me.SetColumnNull("ObraVendaGerada_rcf")
-			Else
+			If Not Me.IsColumnNull("ObraVendaGerada_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.ObraVendaGerada_rcf = Me.ObraVendaGerada_rcf
 			End If
 
-			If Me.IsColumnNull("NumVendaGerada_rcf") Then
-				Me.SetColumnNull("NumVendaGerada_rcf")
-			Else
+			If Not Me.IsColumnNull("NumVendaGerada_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.NumVendaGerada_rcf = Me.NumVendaGerada_rcf
 			End If
 
-			If Me.IsColumnNull("TipoParcVendaGerada_rcf") Then
-				Me.SetColumnNull("TipoParcVendaGerada_rcf")
-			Else
+			If Not Me.IsColumnNull("TipoParcVendaGerada_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.TipoParcVendaGerada_rcf = Me.TipoParcVendaGerada_rcf
 			End If
 
-			If Me.IsColumnNull("NumParcVendaGerada_rcf") Then
-				Me.SetColumnNull("NumParcVendaGerada_rcf")
-			Else
+			If Not Me.IsColumnNull("NumParcVendaGerada_rcf") Then
 				objReconhecimentoControleFinanceiroInfo.NumParcVendaGerada_rcf = Me.NumParcVendaGerada_rcf
 			End If
 
-			If Me.IsColumnNull("NumParcGerVendaGerada") Then
-				Me.SetColumnNull("NumParcGerVendaGerada")
-			Else
+			If Not Me.IsColumnNull("NumParcGerVendaGerada") Then
 				objReconhecimentoControleFinanceiroInfo.NumParcGerVendaGerada = Me.NumParcGerVendaGerada
 			End If
 

@@ -2926,14 +2926,10 @@ Public MustInherit Class _ReconhecimentoJurosObra
             ' When the column is null, the info's UsrAtInat_RJO is left at its default rather
             ' than copied. The same rule applies to DataAtInat_RJO below. The column names
             ' here are literals, so renaming the column means changing them as well.
-            If IsColumnNull("UsrAtInat_RJO") Then
-                SetColumnNull("UsrAtInat_RJO")
-            Else
+            If Not IsColumnNull("UsrAtInat_RJO") Then
                 objReconhecimentoJurosObraInfo.UsrAtInat_RJO = UsrAtInat_RJO
             End If
-            If IsColumnNull("DataAtInat_RJO") Then
-                SetColumnNull("DataAtInat_RJO")
-            Else
+            If Not IsColumnNull("DataAtInat_RJO") Then
                 objReconhecimentoJurosObraInfo.DataAtInat_RJO = DataAtInat_RJO
             End If
 

@@ -708,17 +708,13 @@ Public MustInherit Class _RecursoTreinamento
             objInfo.NumTipRec_RecTre = Me.NumTipRec_RecTre
             ' A null Utilizado_RecTre or Anexos_RecTre leaves that property unset on the
             ' returned info; the column is not read.
-            If MyBase.IsColumnNull("Utilizado_RecTre") = True Then
-                MyBase.SetColumnNull("Utilizado_RecTre")
-            Else
+            If Not MyBase.IsColumnNull("Utilizado_RecTre") Then
                 objInfo.Utilizado_RecTre = Me.Utilizado_RecTre
             End If
             objInfo.Qtde_RecTre = Me.Qtde_RecTre
             objInfo.ValPrecoUnit_RecTre = Me.ValPrecoUnit_RecTre
             objInfo.Emp_RecTre = Me.Emp_RecTre
-            If MyBase.IsColumnNull("Anexos_RecTre") = True Then
-                MyBase.SetColumnNull("Anexos_RecTre")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_RecTre") Then
                 objInfo.Anexos_RecTre = Me.Anexos_RecTre
             End If
         End If

@@ -645,9 +645,7 @@ Partial Public MustInherit Class _RegistroControleMaterial
 				' info property keeps its default.
 				ObjInfo.Num_ContMat = Me.Num_ContMat
 				
-				If Me.IsColumnNull("ResRec_ContMat") then
-                   				 Me.SetColumnNull("ResRec_ContMat")
-				Else
+				If Not Me.IsColumnNull("ResRec_ContMat") Then
 				ObjInfo.ResRec_ContMat = Me.ResRec_ContMat
 				End If
 						
@@ -655,79 +653,55 @@ Partial Public MustInherit Class _RegistroControleMaterial
 				
 				ObjInfo.Obra_ContMat = Me.Obra_ContMat
 				
-				If Me.IsColumnNull("CodFornecedor_ContMat") then
-                   				 Me.SetColumnNull("CodFornecedor_ContMat")
-				Else
+				If Not Me.IsColumnNull("CodFornecedor_ContMat") Then
 				ObjInfo.CodFornecedor_ContMat = Me.CodFornecedor_ContMat
 				End If
 						
-				If Me.IsColumnNull("Aprovado_ContMat") then
-                   				 Me.SetColumnNull("Aprovado_ContMat")
-				Else
+				If Not Me.IsColumnNull("Aprovado_ContMat") Then
 				ObjInfo.Aprovado_ContMat = Me.Aprovado_ContMat
 				End If
 						
-				If Me.IsColumnNull("NotaFiscal_ContMat") then
-                   				 Me.SetColumnNull("NotaFiscal_ContMat")
-				Else
+				If Not Me.IsColumnNull("NotaFiscal_ContMat") Then
 				ObjInfo.NotaFiscal_ContMat = Me.NotaFiscal_ContMat
 				End If
 						
-				If Me.IsColumnNull("DtRegistro_ContMat") then
-                   				 Me.SetColumnNull("DtRegistro_ContMat")
-				Else
+				If Not Me.IsColumnNull("DtRegistro_ContMat") Then
 				ObjInfo.DtRegistro_ContMat = Me.DtRegistro_ContMat
 				End If
 						
-				If Me.IsColumnNull("IdenTLocal_ContMat") then
-                   				 Me.SetColumnNull("IdenTLocal_ContMat")
-				Else
+				If Not Me.IsColumnNull("IdenTLocal_ContMat") Then
 				ObjInfo.IdenTLocal_ContMat = Me.IdenTLocal_ContMat
 				End If
 						
-				If Me.IsColumnNull("DtCad_ContMat") then
-                   				 Me.SetColumnNull("DtCad_ContMat")
-				Else
+				If Not Me.IsColumnNull("DtCad_ContMat") Then
 				ObjInfo.DtCad_ContMat = Me.DtCad_ContMat
 				End If
 						
-				If Me.IsColumnNull("UsrAlt_ContMat") then
-                   				 Me.SetColumnNull("UsrAlt_ContMat")
-				Else
+				If Not Me.IsColumnNull("UsrAlt_ContMat") Then
 				ObjInfo.UsrAlt_ContMat = Me.UsrAlt_ContMat
 				End If
 						
-				If Me.IsColumnNull("DtAlt_ContMat") then
-                   				 Me.SetColumnNull("DtAlt_ContMat")
-				Else
+				If Not Me.IsColumnNull("DtAlt_ContMat") Then
 				ObjInfo.DtAlt_ContMat = Me.DtAlt_ContMat
 				End If
 						
-				If Me.IsColumnNull("UsrCad_ContMat") then
-                   				 Me.SetColumnNull("UsrCad_ContMat")
-				Else
+				If Not Me.IsColumnNull("UsrCad_ContMat") Then
 				ObjInfo.UsrCad_ContMat = Me.UsrCad_ContMat
 				End If
 						
-				If Me.IsColumnNull("CodResp_ContMat") then
-                   				 Me.SetColumnNull("CodResp_ContMat")
-				Else
+				If Not Me.IsColumnNull("CodResp_ContMat") Then
 				ObjInfo.CodResp_ContMat = Me.CodResp_ContMat
 				End If
 						
 				ObjInfo.Emp_ContMat = Me.Emp_ContMat
 				
-				If Me.IsColumnNull("Anexos_ContMat") then
-                   				 Me.SetColumnNull("Anexos_ContMat")
-				Else
+				If Not Me.IsColumnNull("Anexos_ContMat") Then
 				ObjInfo.Anexos_ContMat = Me.Anexos_ContMat
 				End If
 						
 				ObjInfo.TipoOrigem_ContMat = Me.TipoOrigem_ContMat
 				
-				If Me.IsColumnNull("Origem_ContMat") then
-                   				 Me.SetColumnNull("Origem_ContMat")
-				Else
+				If Not Me.IsColumnNull("Origem_ContMat") Then
 				ObjInfo.Origem_ContMat = Me.Origem_ContMat
 				End If
 						

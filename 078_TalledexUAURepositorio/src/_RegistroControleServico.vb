@@ -1021,71 +1021,45 @@ Public MustInherit Class _RegistroControleServico
             objRegistroControleServicoInfo.Num_ContServ = Me.Num_ContServ
             objRegistroControleServicoInfo.CodServico_ContServ = Me.CodServico_ContServ
             objRegistroControleServicoInfo.Obra_ContServ = Me.Obra_ContServ
-            If Me.IsColumnNull(ColumnNames.LocalRegistro_ContServ) Then
-                Me.SetColumnNull(ColumnNames.LocalRegistro_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.LocalRegistro_ContServ) Then
                 objRegistroControleServicoInfo.LocalRegistro_ContServ = Me.LocalRegistro_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.DtAbertura_ContServ) Then
-                Me.SetColumnNull(ColumnNames.DtAbertura_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtAbertura_ContServ) Then
                 objRegistroControleServicoInfo.DtAbertura_ContServ = Me.DtAbertura_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.DtFechar_ContServ) Then
-                Me.SetColumnNull(ColumnNames.DtFechar_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtFechar_ContServ) Then
                 objRegistroControleServicoInfo.DtFechar_ContServ = Me.DtFechar_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.Aprovado_ContServ) Then
-                Me.SetColumnNull(ColumnNames.Aprovado_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Aprovado_ContServ) Then
                 objRegistroControleServicoInfo.Aprovado_ContServ = Me.Aprovado_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.Responsavel_ContServ) Then
-                Me.SetColumnNull(ColumnNames.Responsavel_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Responsavel_ContServ) Then
                 objRegistroControleServicoInfo.Responsavel_ContServ = Me.Responsavel_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.Anotacao_ContServ) Then
-                Me.SetColumnNull(ColumnNames.Anotacao_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anotacao_ContServ) Then
                 objRegistroControleServicoInfo.Anotacao_ContServ = Me.Anotacao_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.UsrCad_ContServ) Then
-                Me.SetColumnNull(ColumnNames.UsrCad_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrCad_ContServ) Then
                 objRegistroControleServicoInfo.UsrCad_ContServ = Me.UsrCad_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.DtCad_ContServ) Then
-                Me.SetColumnNull(ColumnNames.DtCad_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtCad_ContServ) Then
                 objRegistroControleServicoInfo.DtCad_ContServ = Me.DtCad_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.UsrAlt_ContServ) Then
-                Me.SetColumnNull(ColumnNames.UsrAlt_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.UsrAlt_ContServ) Then
                 objRegistroControleServicoInfo.UsrAlt_ContServ = Me.UsrAlt_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.DtAlt_ContServ) Then
-                Me.SetColumnNull(ColumnNames.DtAlt_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DtAlt_ContServ) Then
                 objRegistroControleServicoInfo.DtAlt_ContServ = Me.DtAlt_ContServ
             End If
-            If Me.IsColumnNull(ColumnNames.CodResp_ContServ) Then
-                Me.SetColumnNull(ColumnNames.CodResp_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodResp_ContServ) Then
                 objRegistroControleServicoInfo.CodResp_ContServ = Me.CodResp_ContServ
             End If
             objRegistroControleServicoInfo.Emp_ContServ = Me.Emp_ContServ
-            If Me.IsColumnNull(ColumnNames.Anexos_ContServ) Then
-                Me.SetColumnNull(ColumnNames.Anexos_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_ContServ) Then
                 objRegistroControleServicoInfo.Anexos_ContServ = Me.Anexos_ContServ
             End If
             objRegistroControleServicoInfo.TipoOrigem_ContServ = Me.TipoOrigem_ContServ
-            If Me.IsColumnNull(ColumnNames.Origem_ContServ) Then
-                Me.SetColumnNull(ColumnNames.Origem_ContServ)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Origem_ContServ) Then
                 objRegistroControleServicoInfo.Origem_ContServ = Me.Origem_ContServ
             End If
 

@@ -1117,115 +1117,72 @@ Public MustInherit Class _RegistroNaoConformidade
 		If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF Then
 			' The key is copied without a null check.
 			objInfo.Num_RNConf = Num_RNConf
-			' A null column leaves the data object's field untouched. The SetColumnNull call acts
-			' on the entity's own column, which is already null.
-			If MyBase.IsColumnNull("DtOcorrencia_RNConf") Then
-				MyBase.SetColumnNull("DtOcorrencia_RNConf")
-			Else
+			' A null column leaves the data object's field untouched.
+			If Not MyBase.IsColumnNull("DtOcorrencia_RNConf") Then
 				objInfo.DtOcorrencia_RNConf = DtOcorrencia_RNConf
 			End If
-			If MyBase.IsColumnNull("Local_RNConf") Then
-				MyBase.SetColumnNull("Local_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Local_RNConf") Then
 				objInfo.Local_RNConf = Local_RNConf
 			End If
-			If MyBase.IsColumnNull("Descri_RNConf") Then
-				MyBase.SetColumnNull("Descri_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Descri_RNConf") Then
 				objInfo.Descri_RNConf = Descri_RNConf
 			End If
-			If MyBase.IsColumnNull("Responsavel_RNConf") Then
-				MyBase.SetColumnNull("Responsavel_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Responsavel_RNConf") Then
 				objInfo.Responsavel_RNConf = Responsavel_RNConf
 			End If
-			If MyBase.IsColumnNull("EncaminharReg_RNConf") Then
-				MyBase.SetColumnNull("EncaminharReg_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("EncaminharReg_RNConf") Then
 				objInfo.EncaminharReg_RNConf = EncaminharReg_RNConf
 			End If
 			' Processo_RNConf, and Emp_RNConf further down, are copied without a null check,
 			' matching AddNew.
 			objInfo.Processo_RNConf = Processo_RNConf
-			If MyBase.IsColumnNull("Onde_RNConf") Then
-				MyBase.SetColumnNull("Onde_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Onde_RNConf") Then
 				objInfo.Onde_RNConf = Onde_RNConf
 			End If
-			If MyBase.IsColumnNull("UsrCad_RNConf") Then
-				MyBase.SetColumnNull("UsrCad_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("UsrCad_RNConf") Then
 				objInfo.UsrCad_RNConf = UsrCad_RNConf
 			End If
-			If MyBase.IsColumnNull("DtCad_RNConf") Then
-				MyBase.SetColumnNull("DtCad_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("DtCad_RNConf") Then
 				objInfo.DtCad_RNConf = DtCad_RNConf
 			End If
-			If MyBase.IsColumnNull("UsrAlt_RNConf") Then
-				MyBase.SetColumnNull("UsrAlt_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("UsrAlt_RNConf") Then
 				objInfo.UsrAlt_RNConf = UsrAlt_RNConf
 			End If
-			If MyBase.IsColumnNull("DtAlt_RNConf") Then
-				MyBase.SetColumnNull("DtAlt_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("DtAlt_RNConf") Then
 				objInfo.DtAlt_RNConf = DtAlt_RNConf
 			End If
-			If MyBase.IsColumnNull("NumRelatorio_RNConf") Then
-				MyBase.SetColumnNull("NumRelatorio_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("NumRelatorio_RNConf") Then
 				objInfo.NumRelatorio_RNConf = NumRelatorio_RNConf
 			End If
-			If MyBase.IsColumnNull("TipoApontamento_RNConf") Then
-				MyBase.SetColumnNull("TipoApontamento_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("TipoApontamento_RNConf") Then
 				objInfo.TipoApontamento_RNConf = TipoApontamento_RNConf
 			End If
-			If MyBase.IsColumnNull("CodResp_RNConf") Then
-				MyBase.SetColumnNull("CodResp_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("CodResp_RNConf") Then
 				objInfo.CodResp_RNConf = CodResp_RNConf
 			End If
 			objInfo.Emp_RNConf = Emp_RNConf
-			If MyBase.IsColumnNull("Anexos_RNConf") Then
-				MyBase.SetColumnNull("Anexos_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_RNConf") Then
 				objInfo.Anexos_RNConf = Anexos_RNConf
 			End If
-			If MyBase.IsColumnNull("NumNConfPai_RnConf") Then
-				MyBase.SetColumnNull("NumNConfPai_RnConf")
-			Else
+			If Not MyBase.IsColumnNull("NumNConfPai_RnConf") Then
 				objInfo.NumNConfPai_RnConf = NumNConfPai_RnConf
 			End If
-			If MyBase.IsColumnNull("Concluida_RNConf") Then
-				MyBase.SetColumnNull("Concluida_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Concluida_RNConf") Then
 				objInfo.Concluida_RNConf = Concluida_RNConf
 			End If
-			If MyBase.IsColumnNull("UsrConcluiu_RNConf") Then
-				MyBase.SetColumnNull("UsrConcluiu_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("UsrConcluiu_RNConf") Then
 				objInfo.UsrConcluiu_RNConf = UsrConcluiu_RNConf
 			End If
-			If MyBase.IsColumnNull("DtConcluiu_RNConf") Then
-				MyBase.SetColumnNull("DtConcluiu_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("DtConcluiu_RNConf") Then
 				objInfo.DtConcluiu_RNConf = DtConcluiu_RNConf
 			End If
-			If MyBase.IsColumnNull("CodCateg_RNConf") Then
-				MyBase.SetColumnNull("CodCateg_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("CodCateg_RNConf") Then
 				objInfo.CodCateg_RNConf = CodCateg_RNConf
 			End If
-			If MyBase.IsColumnNull("NumVtwf_RNConf") Then
-				MyBase.SetColumnNull("NumVtwf_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("NumVtwf_RNConf") Then
 				objInfo.NumVtwf_RNConf = NumVtwf_RNConf
 			End If
-			If MyBase.IsColumnNull("Origem_RNConf") Then
-				MyBase.SetColumnNull("Origem_RNConf")
-			Else
+			If Not MyBase.IsColumnNull("Origem_RNConf") Then
 				objInfo.Origem_RNConf = Origem_RNConf
 			End If
 		End If

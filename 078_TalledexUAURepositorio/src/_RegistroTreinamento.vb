@@ -1037,41 +1037,29 @@ Public MustInherit Class _RegistroTreinamento
         objInfo.NumSol_RegTre = Me.NumSol_RegTre
 
         ' Null columns are not copied, so they keep the info object's default value.
-        If Me.IsColumnNull("Instrutor_RegTre") Then
-            Me.SetColumnNull("Instrutor_RegTre")
-        Else
+        If Not Me.IsColumnNull("Instrutor_RegTre") Then
             objInfo.Instrutor_RegTre = Me.Instrutor_RegTre
         End If
 
-        If Me.IsColumnNull("DtInicio_RegTre") Then
-            Me.SetColumnNull("DtInicio_RegTre")
-        Else
+        If Not Me.IsColumnNull("DtInicio_RegTre") Then
             objInfo.DtInicio_RegTre = Me.DtInicio_RegTre
         End If
 
-        If Me.IsColumnNull("DtFim_RegTre") Then
-            Me.SetColumnNull("DtFim_RegTre")
-        Else
+        If Not Me.IsColumnNull("DtFim_RegTre") Then
             objInfo.DtFim_RegTre = Me.DtFim_RegTre
         End If
 
-        If Me.IsColumnNull("CargaHor_RegTre") Then
-            Me.SetColumnNull("CargaHor_RegTre")
-        Else
+        If Not Me.IsColumnNull("CargaHor_RegTre") Then
             objInfo.CargaHor_RegTre = Me.CargaHor_RegTre
         End If
 
-        If Me.IsColumnNull("Observacao_RegTre") Then
-            Me.SetColumnNull("Observacao_RegTre")
-        Else
+        If Not Me.IsColumnNull("Observacao_RegTre") Then
             objInfo.Observacao_RegTre = Me.Observacao_RegTre
         End If
 
         objInfo.Emp_RegTre = Me.Emp_RegTre
 
-        If Me.IsColumnNull("Anexos_RegTre") Then
-            Me.SetColumnNull("Anexos_RegTre")
-        Else
+        If Not Me.IsColumnNull("Anexos_RegTre") Then
             objInfo.Anexos_RegTre = Me.Anexos_RegTre
         End If
 

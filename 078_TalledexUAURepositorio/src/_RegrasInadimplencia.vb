@@ -1522,9 +1522,7 @@ Public MustInherit Class _RegrasInadimplencia
 
 			' Null nullable columns are left unset on the Info object, so the caller sees that
 			' object's own null state for them.
-			If (MyBase.IsColumnNull("NumInt_rin")) Then
-				MyBase.SetColumnNull("NumInt_rin")
-			Else
+			If Not MyBase.IsColumnNull("NumInt_rin") Then
 				objRegrasInadimplenciaInfo.NumInt_rin = Me.NumInt_rin
 			End If
 
@@ -1532,15 +1530,11 @@ Public MustInherit Class _RegrasInadimplencia
 
 			objRegrasInadimplenciaInfo.DtCad_rin = Me.DtCad_rin
 
-			If (MyBase.IsColumnNull("UsrAlt_rin")) Then
-				MyBase.SetColumnNull("UsrAlt_rin")
-			Else
+			If Not MyBase.IsColumnNull("UsrAlt_rin") Then
 				objRegrasInadimplenciaInfo.UsrAlt_rin = Me.UsrAlt_rin
 			End If
 
-			If (MyBase.IsColumnNull("DtAlt_rin")) Then
-				MyBase.SetColumnNull("DtAlt_rin")
-			Else
+			If Not MyBase.IsColumnNull("DtAlt_rin") Then
 				objRegrasInadimplenciaInfo.DtAlt_rin = Me.DtAlt_rin
 			End If
 

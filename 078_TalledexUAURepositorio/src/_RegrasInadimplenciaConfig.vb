@@ -665,8 +665,6 @@ Public MustInherit Class _RegrasInadimplenciaConfig
 
 		If Not Me.IsColumnNull("JSON_ric") Then
 			objRegrasInadimplenciaConfigInfo.JSON_ric = JSON_ric
-		Else
-			Me.SetColumnNull("JSON_ric")
 		End If
 
 		objRegrasInadimplenciaConfigInfo.UsrCad_ric = UsrCad_ric
@@ -674,14 +672,10 @@ Public MustInherit Class _RegrasInadimplenciaConfig
 
 		If Not Me.IsColumnNull("UsrAlt_ric") Then
 			objRegrasInadimplenciaConfigInfo.UsrAlt_ric = UsrAlt_ric
-		Else
-			Me.SetColumnNull("UsrAlt_ric")
 		End If
 
 		If Not Me.IsColumnNull("DtAlt_ric") Then
 			objRegrasInadimplenciaConfigInfo.DtAlt_ric = DtAlt_ric
-		Else
-			Me.SetColumnNull("DtAlt_ric")
 		End If
 
 		objRegrasInadimplenciaConfigInfo.Ativo_ric = Ativo_ric

@@ -1579,47 +1579,33 @@ Public MustInherit Class _RegrasSenhaUAU
             ' columns, a null leaves the matching info field unset.
             objRegrasSenhaUAUInfo.Num_RgrShUau = Me.Num_RgrShUau
 
-            If MyBase.IsColumnNull("TamanhoMinimo_RgrShUau") Then
-                MyBase.SetColumnNull("TamanhoMinimo_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("TamanhoMinimo_RgrShUau") Then
                 objRegrasSenhaUAUInfo.TamanhoMinimo_RgrShUau = Me.TamanhoMinimo_RgrShUau
             End If
 
-            If MyBase.IsColumnNull("SenhaForte_RgrShUau") Then
-                MyBase.SetColumnNull("SenhaForte_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("SenhaForte_RgrShUau") Then
                 objRegrasSenhaUAUInfo.SenhaForte_RgrShUau = Me.SenhaForte_RgrShUau
             End If
 
-            If MyBase.IsColumnNull("QtdeHistorico_RgrShUau") Then
-                MyBase.SetColumnNull("QtdeHistorico_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("QtdeHistorico_RgrShUau") Then
                 objRegrasSenhaUAUInfo.QtdeHistorico_RgrShUau = Me.QtdeHistorico_RgrShUau
             End If
 
-            If MyBase.IsColumnNull("DiasExpiracao_RgrShUau") Then
-                MyBase.SetColumnNull("DiasExpiracao_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("DiasExpiracao_RgrShUau") Then
                 objRegrasSenhaUAUInfo.DiasExpiracao_RgrShUau = Me.DiasExpiracao_RgrShUau
             End If
 
-            If MyBase.IsColumnNull("InativarUsuario_RgrShUau") Then
-                MyBase.SetColumnNull("InativarUsuario_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("InativarUsuario_RgrShUau") Then
                 objRegrasSenhaUAUInfo.InativarUsuario_RgrShUau = Me.InativarUsuario_RgrShUau
             End If
 
             objRegrasSenhaUAUInfo.MetodoLogin_RgrShUau = Me.MetodoLogin_RgrShUau
 
-            If MyBase.IsColumnNull("DominioAD_RgrShUau") Then
-                MyBase.SetColumnNull("DominioAD_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("DominioAD_RgrShUau") Then
                 objRegrasSenhaUAUInfo.DominioAD_RgrShUau = Me.DominioAD_RgrShUau
             End If
 
-            If MyBase.IsColumnNull("LoginAutomatico_RgrShUau") Then
-                MyBase.SetColumnNull("LoginAutomatico_RgrShUau")
-            Else
+            If Not MyBase.IsColumnNull("LoginAutomatico_RgrShUau") Then
                 objRegrasSenhaUAUInfo.LoginAutomatico_RgrShUau = Me.LoginAutomatico_RgrShUau
             End If
 

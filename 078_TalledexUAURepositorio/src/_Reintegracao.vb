@@ -727,32 +727,22 @@ Public MustInherit Class _Reintegracao
 			dadosReintegracao.TipoReintegracao_Reint = Me.TipoReintegracao_Reint
 			' When a nullable column is null, the matching info field is not assigned and
 			' keeps its own default.
-			If Me.IsColumnNull(ColumnNames.NumProcesso_Reint) Then
-				Me.SetColumnNull(ColumnNames.NumProcesso_Reint)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.NumProcesso_Reint) Then
 				dadosReintegracao.NumProcesso_Reint = Me.NumProcesso_Reint
 			End If
-			If Me.IsColumnNull(ColumnNames.LeiAnistia_Reint) Then
-				Me.SetColumnNull(ColumnNames.LeiAnistia_Reint)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.LeiAnistia_Reint) Then
 				dadosReintegracao.LeiAnistia_Reint = Me.LeiAnistia_Reint
 			End If
 			dadosReintegracao.DataRetorno_Reint = Me.DataRetorno_Reint
-			If Me.IsColumnNull(ColumnNames.DataEfeito_Reint) Then
-				Me.SetColumnNull(ColumnNames.DataEfeito_Reint)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataEfeito_Reint) Then
 				dadosReintegracao.DataEfeito_Reint = Me.DataEfeito_Reint
 			End If
 			dadosReintegracao.UsrAlt_Reint = Me.UsrAlt_Reint
 			dadosReintegracao.DataAlt_Reint = Me.DataAlt_Reint
-			If Me.IsColumnNull(ColumnNames.CAPEstorno_Reint) Then
-				Me.SetColumnNull(ColumnNames.CAPEstorno_Reint)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CAPEstorno_Reint) Then
 				dadosReintegracao.CAPEstorno_Reint = Me.CAPEstorno_Reint
 			End If
-			If Me.IsColumnNull(ColumnNames.Observacao_Reint) Then
-				Me.SetColumnNull(ColumnNames.Observacao_Reint)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Observacao_Reint) Then
 				dadosReintegracao.Observacao_Reint = Me.Observacao_Reint
 			End If
 		End If

@@ -3116,31 +3116,23 @@ Public Function GetInfoData() As RelatorioAdmObraInfo
 		objRelatorioAdmObraInfo.DataAlt_RelAdmObr = Me.DataAlt_RelAdmObr
 		' For a null Anexos, DataAprov, UsrAprov or NotaExplicativa, the info member is not
 		' assigned and keeps its default.
-		If Me.IsColumnNull("Anexos_RelAdmObr") Then
-			Me.SetColumnNull("Anexos_RelAdmObr")
-		Else
+		If Not Me.IsColumnNull("Anexos_RelAdmObr") Then
 			objRelatorioAdmObraInfo.Anexos_RelAdmObr = Me.Anexos_RelAdmObr
 		End If
 		objRelatorioAdmObraInfo.EmpFaturar_RelAdmObr = Me.EmpFaturar_RelAdmObr
 		objRelatorioAdmObraInfo.Aprovado_RelAdmObr = Me.Aprovado_RelAdmObr
 		objRelatorioAdmObraInfo.TipoCaucaoTxAdm_RelAdmObr = Me.TipoCaucaoTxAdm_RelAdmObr
-		If Me.IsColumnNull("DataAprov_RelAdmObr") Then
-			Me.SetColumnNull("DataAprov_RelAdmObr")
-		Else
+		If Not Me.IsColumnNull("DataAprov_RelAdmObr") Then
 			objRelatorioAdmObraInfo.DataAprov_RelAdmObr = Me.DataAprov_RelAdmObr
 		End If
-		If Me.IsColumnNull("UsrAprov_RelAdmObr") Then
-			Me.SetColumnNull("UsrAprov_RelAdmObr")
-		Else
+		If Not Me.IsColumnNull("UsrAprov_RelAdmObr") Then
 			objRelatorioAdmObraInfo.UsrAprov_RelAdmObr = Me.UsrAprov_RelAdmObr
 		End If
 		objRelatorioAdmObraInfo.CaucaoTxAdm_RelAdmObr = Me.CaucaoTxAdm_RelAdmObr
 		objRelatorioAdmObraInfo.ImpostosTxAdm_RelAdmObr = Me.ImpostosTxAdm_RelAdmObr
 		objRelatorioAdmObraInfo.PorcTxAdm_RelAdmObr = Me.PorcTxAdm_RelAdmObr
 		objRelatorioAdmObraInfo.TipoTxAdm_RelAdmObr = Me.TipoTxAdm_RelAdmObr
-		If Me.IsColumnNull("NotaExplicativa_RelAdmObr") Then
-			Me.SetColumnNull("NotaExplicativa_RelAdmObr")
-		Else
+		If Not Me.IsColumnNull("NotaExplicativa_RelAdmObr") Then
 			objRelatorioAdmObraInfo.NotaExplicativa_RelAdmObr = Me.NotaExplicativa_RelAdmObr
 		End If
 

@@ -2904,62 +2904,40 @@ Public MustInherit Class _RequisicaoCompra
       GetInfoData.CodForn_ReqComp = Me.CodForn_ReqComp
       GetInfoData.Estagio_ReqComp = Me.Estagio_ReqComp
       ' For null columns the info property is left unset, so the info keeps its own default for
-      ' that column. SetColumnNull here acts on this entity's row, not on the info.
-      If Me.IsColumnNull("NumOC_ReqComp") Then
-        Me.SetColumnNull("NumOC_ReqComp")
-      Else
+      ' that column.
+      If Not Me.IsColumnNull("NumOC_ReqComp") Then
         GetInfoData.NumOC_ReqComp = Me.NumOC_ReqComp
       End If
-      If Me.IsColumnNull("NumAc_ReqComp") Then
-        Me.SetColumnNull("NumAc_ReqComp")
-      Else
+      If Not Me.IsColumnNull("NumAc_ReqComp") Then
         GetInfoData.NumAc_ReqComp = Me.NumAc_ReqComp
       End If
-      If Me.IsColumnNull("NumPedFrete_ReqComp") Then
-        Me.SetColumnNull("NumPedFrete_ReqComp")
-      Else
+      If Not Me.IsColumnNull("NumPedFrete_ReqComp") Then
         GetInfoData.NumPedFrete_ReqComp = Me.NumPedFrete_ReqComp
       End If
       GetInfoData.Confirmada_ReqComp = Me.Confirmada_ReqComp
       GetInfoData.Tipo_ReqComp = Me.Tipo_ReqComp
-      If Me.IsColumnNull("NumReqG_ReqComp") Then
-        Me.SetColumnNull("NumReqG_ReqComp")
-      Else
+      If Not Me.IsColumnNull("NumReqG_ReqComp") Then
         GetInfoData.NumReqG_ReqComp = Me.NumReqG_ReqComp
       End If
-      If Me.IsColumnNull("Origem_ReqComp") Then
-        Me.SetColumnNull("Origem_ReqComp")
-      Else
+      If Not Me.IsColumnNull("Origem_ReqComp") Then
         GetInfoData.Origem_ReqComp = Me.Origem_ReqComp
       End If
-      If Me.IsColumnNull("ReqFatDireto_ReqComp") Then
-        Me.SetColumnNull("ReqFatDireto_ReqComp")
-      Else
+      If Not Me.IsColumnNull("ReqFatDireto_ReqComp") Then
         GetInfoData.ReqFatDireto_ReqComp = Me.ReqFatDireto_ReqComp
       End If
-      If Me.IsColumnNull("DiasPgtoAposEmissaoNF_ReqComp") Then
-        Me.SetColumnNull("DiasPgtoAposEmissaoNF_ReqComp")
-      Else
+      If Not Me.IsColumnNull("DiasPgtoAposEmissaoNF_ReqComp") Then
         GetInfoData.DiasPgtoAposEmissaoNF_ReqComp = Me.DiasPgtoAposEmissaoNF_ReqComp
       End If
-      If Me.IsColumnNull("ControlaEst_ReqComp") Then
-        Me.SetColumnNull("ControlaEst_ReqComp")
-      Else
+      If Not Me.IsColumnNull("ControlaEst_ReqComp") Then
         GetInfoData.ControlaEst_ReqComp = Me.ControlaEst_ReqComp
       End If
-      If Me.IsColumnNull("AcompEnt_ReqComp") Then
-        Me.SetColumnNull("AcompEnt_ReqComp")
-      Else
+      If Not Me.IsColumnNull("AcompEnt_ReqComp") Then
         GetInfoData.AcompEnt_ReqComp = Me.AcompEnt_ReqComp
       End If
-      If Me.IsColumnNull("DtPrevisaoEnt_ReqComp") Then
-        Me.SetColumnNull("DtPrevisaoEnt_ReqComp")
-      Else
+      If Not Me.IsColumnNull("DtPrevisaoEnt_ReqComp") Then
         GetInfoData.DtPrevisaoEnt_ReqComp = Me.DtPrevisaoEnt_ReqComp
       End If
-      If Me.IsColumnNull("DtVencimento_ReqComp") Then
-        Me.SetColumnNull("DtVencimento_ReqComp")
-      Else
+      If Not Me.IsColumnNull("DtVencimento_ReqComp") Then
         GetInfoData.DtVencimento_ReqComp = Me.DtVencimento_ReqComp
       End If
 

@@ -2086,32 +2086,22 @@ Public MustInherit Class _RequisicaoEstoqueMob
 				iRequisicaoEstoqueMobInfo.EmergencialReqEst_rest = Me.EmergencialReqEst_rest
 				' For a null column the info property is not assigned and keeps its default. The
 				' typed getter is never called on that column.
-				If .IsColumnNull("CodRespReqEst_rest") then
-					.SetColumnNull("CodRespReqEst_rest")		
-				Else
+				If Not .IsColumnNull("CodRespReqEst_rest") Then
 					iRequisicaoEstoqueMobInfo.CodRespReqEst_rest = Me.CodRespReqEst_rest
 				End If
-				If .IsColumnNull("ObservacaoReqEst_rest") then
-					.SetColumnNull("ObservacaoReqEst_rest")		
-				Else
+				If Not .IsColumnNull("ObservacaoReqEst_rest") Then
 					iRequisicaoEstoqueMobInfo.ObservacaoReqEst_rest = Me.ObservacaoReqEst_rest
 				End If
 				iRequisicaoEstoqueMobInfo.StatusReqEst_rest = Me.StatusReqEst_rest
 				iRequisicaoEstoqueMobInfo.UsrCadReqEst_rest = Me.UsrCadReqEst_rest
 				iRequisicaoEstoqueMobInfo.DataCadReqEst_rest = Me.DataCadReqEst_rest
-				If .IsColumnNull("Anexos_rest") then
-					.SetColumnNull("Anexos_rest")		
-				Else
+				If Not .IsColumnNull("Anexos_rest") Then
 					iRequisicaoEstoqueMobInfo.Anexos_rest = Me.Anexos_rest
 				End If
-				If .IsColumnNull("AprovadaReqEst_rest") then
-					.SetColumnNull("AprovadaReqEst_rest")		
-				Else
+				If Not .IsColumnNull("AprovadaReqEst_rest") Then
 					iRequisicaoEstoqueMobInfo.AprovadaReqEst_rest = Me.AprovadaReqEst_rest
 				End If
-				If .IsColumnNull("CodPersonReqEst_rest") then
-					.SetColumnNull("CodPersonReqEst_rest")		
-				Else
+				If Not .IsColumnNull("CodPersonReqEst_rest") Then
 					iRequisicaoEstoqueMobInfo.CodPersonReqEst_rest = Me.CodPersonReqEst_rest
 				End If
 

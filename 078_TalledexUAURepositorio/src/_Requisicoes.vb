@@ -1588,23 +1588,17 @@ Public MustInherit Class _Requisicoes
 			objInfo.Empresa_req = Me.Empresa_req
 			objInfo.NumRequisicao_req = Me.NumRequisicao_req
 			' A null column leaves the matching info field unset, not assigned.
-			If MyBase.IsColumnNull("Obs_req") Then   'Valida se o valor é Nulo
-                MyBase.SetColumnNull("Obs_req")
-            Else
+			If Not MyBase.IsColumnNull("Obs_req") Then   'Valida se o valor é Nulo
 			    objInfo.Obs_req = Me.Obs_req
 			End If
 			objInfo.UsrCad_req = Me.UsrCad_req
 			objInfo.DataCad_req = Me.DataCad_req
 			objInfo.Tipo_req = Me.Tipo_req
 			objInfo.Obra_req = Me.Obra_req
-			If MyBase.IsColumnNull("NumReqEmp_Req") Then   'Valida se o valor é Nulo
-                MyBase.SetColumnNull("NumReqEmp_Req")
-            Else
+			If Not MyBase.IsColumnNull("NumReqEmp_Req") Then   'Valida se o valor é Nulo
 			    objInfo.NumReqEmp_Req = Me.NumReqEmp_Req
 			End If
-			If MyBase.IsColumnNull("CodPesRetirou_Req") Then   'Valida se o valor é Nulo
-                MyBase.SetColumnNull("CodPesRetirou_Req")
-            Else
+			If Not MyBase.IsColumnNull("CodPesRetirou_Req") Then   'Valida se o valor é Nulo
 			    objInfo.CodPesRetirou_Req = Me.CodPesRetirou_Req
 			End If
 		End If		

@@ -36,9 +36,7 @@ Partial Public MustInherit Class _Rescisao
             ' property is never read and the info field stays unassigned, so it keeps its
             ' RescisaoInfo default. A column that can hold NULL needs this same If/Else shape to
             ' keep its property from being read on a NULL row.
-            If Me.IsColumnNull("IndenizacaoAviso_Res") Then
-                Me.SetColumnNull("IndenizacaoAviso_Res")
-            Else
+            If Not Me.IsColumnNull("IndenizacaoAviso_Res") Then
                 infoData.IndenizacaoAviso_Res = Me.IndenizacaoAviso_Res
             End If
 
@@ -46,9 +44,7 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.AvisoIndenizado_Res = Me.AvisoIndenizado_Res
 
-            If Me.IsColumnNull("QtdeDiasAviso_Res") Then
-                Me.SetColumnNull("QtdeDiasAviso_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeDiasAviso_Res") Then
                 infoData.QtdeDiasAviso_Res = Me.QtdeDiasAviso_Res
             End If
 
@@ -68,35 +64,25 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.ValorMedias_Res = Me.ValorMedias_Res
 
-            If Me.IsColumnNull("Semana_Res") Then
-                Me.SetColumnNull("Semana_Res")
-            Else
+            If Not Me.IsColumnNull("Semana_Res") Then
                 infoData.Semana_Res = Me.Semana_Res
             End If
 
-            If Me.IsColumnNull("DataMedia_Res") Then
-                Me.SetColumnNull("DataMedia_Res")
-            Else
+            If Not Me.IsColumnNull("DataMedia_Res") Then
                 infoData.DataMedia_Res = Me.DataMedia_Res
             End If
 
             infoData.CalculaDSR_Res = Me.CalculaDSR_Res
 
-            If Me.IsColumnNull("NumMesesMedia_Res") Then
-                Me.SetColumnNull("NumMesesMedia_Res")
-            Else
+            If Not Me.IsColumnNull("NumMesesMedia_Res") Then
                 infoData.NumMesesMedia_Res = Me.NumMesesMedia_Res
             End If
 
-            If Me.IsColumnNull("QtdeDiasDSR_Res") Then
-                Me.SetColumnNull("QtdeDiasDSR_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeDiasDSR_Res") Then
                 infoData.QtdeDiasDSR_Res = Me.QtdeDiasDSR_Res
             End If
 
-            If Me.IsColumnNull("DescValeTrans_Res") Then
-                Me.SetColumnNull("DescValeTrans_Res")
-            Else
+            If Not Me.IsColumnNull("DescValeTrans_Res") Then
                 infoData.DescValeTrans_Res = Me.DescValeTrans_Res
             End If
 
@@ -104,17 +90,13 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.PagaDecTerceiro_Res = Me.PagaDecTerceiro_Res
 
-            If Me.IsColumnNull("CodSaqueFGTS_Res") Then
-                Me.SetColumnNull("CodSaqueFGTS_Res")
-            Else
+            If Not Me.IsColumnNull("CodSaqueFGTS_Res") Then
                 infoData.CodSaqueFGTS_Res = Me.CodSaqueFGTS_Res
             End If
 
             infoData.QtdeDiasFerColetivas_Res = Me.QtdeDiasFerColetivas_Res
 
-            If Me.IsColumnNull("HorasExtras_Res") Then
-                Me.SetColumnNull("HorasExtras_Res")
-            Else
+            If Not Me.IsColumnNull("HorasExtras_Res") Then
                 infoData.HorasExtras_Res = Me.HorasExtras_Res
             End If
 
@@ -128,9 +110,7 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.ValeTransSalBase_Res = Me.ValeTransSalBase_Res
 
-            If Me.IsColumnNull("QtdeDiasTrab_Res") Then
-                Me.SetColumnNull("QtdeDiasTrab_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeDiasTrab_Res") Then
                 infoData.QtdeDiasTrab_Res = Me.QtdeDiasTrab_Res
             End If
 
@@ -148,9 +128,7 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.ValorTribIRRF_Res = Me.ValorTribIRRF_Res
 
-            If Me.IsColumnNull("QtdeFaltas_Res") Then
-                Me.SetColumnNull("QtdeFaltas_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeFaltas_Res") Then
                 infoData.QtdeFaltas_Res = Me.QtdeFaltas_Res
             End If
 
@@ -168,35 +146,25 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.ValorFGTSDecTerc_Res = Me.ValorFGTSDecTerc_Res
 
-            If Me.IsColumnNull("Complementar_Res") Then
-                Me.SetColumnNull("Complementar_Res")
-            Else
+            If Not Me.IsColumnNull("Complementar_Res") Then
                 infoData.Complementar_Res = Me.Complementar_Res
             End If
 
-            If Me.IsColumnNull("NumProc_Res") Then
-                Me.SetColumnNull("NumProc_Res")
-            Else
+            If Not Me.IsColumnNull("NumProc_Res") Then
                 infoData.NumProc_Res = Me.NumProc_Res
             End If
 
             infoData.ValorIndenizacaoAviso_Res = Me.ValorIndenizacaoAviso_Res
 
-            If Me.IsColumnNull("TipoRes_Res") Then
-                Me.SetColumnNull("TipoRes_Res")
-            Else
+            If Not Me.IsColumnNull("TipoRes_Res") Then
                 infoData.TipoRes_Res = Me.TipoRes_Res
             End If
 
-            If Me.IsColumnNull("UsrCad_Res") Then
-                Me.SetColumnNull("UsrCad_Res")
-            Else
+            If Not Me.IsColumnNull("UsrCad_Res") Then
                 infoData.UsrCad_Res = Me.UsrCad_Res
             End If
 
-            If Me.IsColumnNull("DataCad_Res") Then
-                Me.SetColumnNull("DataCad_Res")
-            Else
+            If Not Me.IsColumnNull("DataCad_Res") Then
                 infoData.DataCad_Res = Me.DataCad_Res
             End If
 
@@ -210,95 +178,65 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.TipoResContrato_Res = Me.TipoResContrato_Res
 
-            If Me.IsColumnNull("UsrGerGrrf_Res") Then
-                Me.SetColumnNull("UsrGerGrrf_Res")
-            Else
+            If Not Me.IsColumnNull("UsrGerGrrf_Res") Then
                 infoData.UsrGerGrrf_Res = Me.UsrGerGrrf_Res
             End If
 
-            If Me.IsColumnNull("DataGerGrrf_Res") Then
-                Me.SetColumnNull("DataGerGrrf_Res")
-            Else
+            If Not Me.IsColumnNull("DataGerGrrf_Res") Then
                 infoData.DataGerGrrf_Res = Me.DataGerGrrf_Res
             End If
 
-            If Me.IsColumnNull("EmpresaProc_Res") Then
-                Me.SetColumnNull("EmpresaProc_Res")
-            Else
+            If Not Me.IsColumnNull("EmpresaProc_Res") Then
                 infoData.EmpresaProc_Res = Me.EmpresaProc_Res
             End If
 
-            If Me.IsColumnNull("ObraProc_Res") Then
-                Me.SetColumnNull("ObraProc_Res")
-            Else
+            If Not Me.IsColumnNull("ObraProc_Res") Then
                 infoData.ObraProc_Res = Me.ObraProc_Res
             End If
 
-            If Me.IsColumnNull("DataInicAviso_Res") Then
-                Me.SetColumnNull("DataInicAviso_Res")
-            Else
+            If Not Me.IsColumnNull("DataInicAviso_Res") Then
                 infoData.DataInicAviso_Res = Me.DataInicAviso_Res
             End If
 
-            If Me.IsColumnNull("ValorRemuneracao_Res") Then
-                Me.SetColumnNull("ValorRemuneracao_Res")
-            Else
+            If Not Me.IsColumnNull("ValorRemuneracao_Res") Then
                 infoData.ValorRemuneracao_Res = Me.ValorRemuneracao_Res
             End If
 
-            If Me.IsColumnNull("QtdeRemuneracao_Res") Then
-                Me.SetColumnNull("QtdeRemuneracao_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeRemuneracao_Res") Then
                 infoData.QtdeRemuneracao_Res = Me.QtdeRemuneracao_Res
             End If
 
-            If Me.IsColumnNull("DataPgto_Res") Then
-                Me.SetColumnNull("DataPgto_Res")
-            Else
+            If Not Me.IsColumnNull("DataPgto_Res") Then
                 infoData.DataPgto_Res = Me.DataPgto_Res
             End If
 
-            If Me.IsColumnNull("TipoSaldoSalario_Res") Then
-                Me.SetColumnNull("TipoSaldoSalario_Res")
-            Else
+            If Not Me.IsColumnNull("TipoSaldoSalario_Res") Then
                 infoData.TipoSaldoSalario_Res = Me.TipoSaldoSalario_Res
             End If
 
-            If Me.IsColumnNull("TipoCalculoFalta_Res") Then
-                Me.SetColumnNull("TipoCalculoFalta_Res")
-            Else
+            If Not Me.IsColumnNull("TipoCalculoFalta_Res") Then
                 infoData.TipoCalculoFalta_Res = Me.TipoCalculoFalta_Res
             End If
 
-            If Me.IsColumnNull("ValorProvRemuneracao_Res") Then
-                Me.SetColumnNull("ValorProvRemuneracao_Res")
-            Else
+            If Not Me.IsColumnNull("ValorProvRemuneracao_Res") Then
                 infoData.ValorProvRemuneracao_Res = Me.ValorProvRemuneracao_Res
             End If
 
-            If Me.IsColumnNull("ValorDescRemuneracao_Res") Then
-                Me.SetColumnNull("ValorDescRemuneracao_Res")
-            Else
+            If Not Me.IsColumnNull("ValorDescRemuneracao_Res") Then
                 infoData.ValorDescRemuneracao_Res = Me.ValorDescRemuneracao_Res
             End If
 
             infoData.ValorMediasDecTerc_Res = Me.ValorMediasDecTerc_Res
 
-            If Me.IsColumnNull("DescValeTransEntregue_Res") Then
-                Me.SetColumnNull("DescValeTransEntregue_Res")
-            Else
+            If Not Me.IsColumnNull("DescValeTransEntregue_Res") Then
                 infoData.DescValeTransEntregue_Res = Me.DescValeTransEntregue_Res
             End If
 
-            If Me.IsColumnNull("QtdeDiasUteisTrab_Res") Then
-                Me.SetColumnNull("QtdeDiasUteisTrab_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeDiasUteisTrab_Res") Then
                 infoData.QtdeDiasUteisTrab_Res = Me.QtdeDiasUteisTrab_Res
             End If
 
-            If Me.IsColumnNull("CAP_Res") Then
-                Me.SetColumnNull("CAP_Res")
-            Else
+            If Not Me.IsColumnNull("CAP_Res") Then
                 infoData.CAP_Res = Me.CAP_Res
             End If
 
@@ -308,139 +246,95 @@ Partial Public MustInherit Class _Rescisao
 
             infoData.ValorMediasFeriasVenc_Res = Me.ValorMediasFeriasVenc_Res
 
-            If Me.IsColumnNull("UsrAprov_Res") Then
-                Me.SetColumnNull("UsrAprov_Res")
-            Else
+            If Not Me.IsColumnNull("UsrAprov_Res") Then
                 infoData.UsrAprov_Res = Me.UsrAprov_Res
             End If
 
-            If Me.IsColumnNull("DataAprov_Res") Then
-                Me.SetColumnNull("DataAprov_Res")
-            Else
+            If Not Me.IsColumnNull("DataAprov_Res") Then
                 infoData.DataAprov_Res = Me.DataAprov_Res
             End If
 
             infoData.Aprovada_Res = Me.Aprovada_Res
 
-            If Me.IsColumnNull("Anexos_Res") Then
-                Me.SetColumnNull("Anexos_Res")
-            Else
+            If Not Me.IsColumnNull("Anexos_Res") Then
                 infoData.Anexos_Res = Me.Anexos_Res
             End If
 
-            If Me.IsColumnNull("QtdeDiasUteis_Res") Then
-                Me.SetColumnNull("QtdeDiasUteis_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeDiasUteis_Res") Then
                 infoData.QtdeDiasUteis_Res = Me.QtdeDiasUteis_Res
             End If
 
-            If Me.IsColumnNull("DataPrevistaPgto_Res") Then
-                Me.SetColumnNull("DataPrevistaPgto_Res")
-            Else
+            If Not Me.IsColumnNull("DataPrevistaPgto_Res") Then
                 infoData.DataPrevistaPgto_Res = Me.DataPrevistaPgto_Res
             End If
 
-            If Me.IsColumnNull("ValorSalBase_Res") Then
-                Me.SetColumnNull("ValorSalBase_Res")
-            Else
+            If Not Me.IsColumnNull("ValorSalBase_Res") Then
                 infoData.ValorSalBase_Res = Me.ValorSalBase_Res
             End If
 
-            If Me.IsColumnNull("CodCargo_Res") Then
-                Me.SetColumnNull("CodCargo_Res")
-            Else
+            If Not Me.IsColumnNull("CodCargo_Res") Then
                 infoData.CodCargo_Res = Me.CodCargo_Res
             End If
 
-            If Me.IsColumnNull("NumFunc_Res") Then
-                Me.SetColumnNull("NumFunc_Res")
-            Else
+            If Not Me.IsColumnNull("NumFunc_Res") Then
                 infoData.NumFunc_Res = Me.NumFunc_Res
             End If
 
-            If Me.IsColumnNull("DataFimAviso_Res") Then
-                Me.SetColumnNull("DataFimAviso_Res")
-            Else
+            If Not Me.IsColumnNull("DataFimAviso_Res") Then
                 infoData.DataFimAviso_Res = Me.DataFimAviso_Res
             End If
 
-            If Me.IsColumnNull("QtdeAvisoPrevioTrab_Res") Then
-                Me.SetColumnNull("QtdeAvisoPrevioTrab_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeAvisoPrevioTrab_Res") Then
                 infoData.QtdeAvisoPrevioTrab_Res = Me.QtdeAvisoPrevioTrab_Res
             End If
 
-            If Me.IsColumnNull("QtdeAvisoPrevioTrabDesc_Res") Then
-                Me.SetColumnNull("QtdeAvisoPrevioTrabDesc_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeAvisoPrevioTrabDesc_Res") Then
                 infoData.QtdeAvisoPrevioTrabDesc_Res = Me.QtdeAvisoPrevioTrabDesc_Res
             End If
 
-            If Me.IsColumnNull("QtdeAvisoPrevioTrabInd_Res") Then
-                Me.SetColumnNull("QtdeAvisoPrevioTrabInd_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeAvisoPrevioTrabInd_Res") Then
                 infoData.QtdeAvisoPrevioTrabInd_Res = Me.QtdeAvisoPrevioTrabInd_Res
             End If
 
-            If Me.IsColumnNull("QtdeAvisoPrevioInd_Res") Then
-                Me.SetColumnNull("QtdeAvisoPrevioInd_Res")
-            Else
+            If Not Me.IsColumnNull("QtdeAvisoPrevioInd_Res") Then
                 infoData.QtdeAvisoPrevioInd_Res = Me.QtdeAvisoPrevioInd_Res
             End If
 
-            If Me.IsColumnNull("CodDep_Res") Then
-                Me.SetColumnNull("CodDep_Res")
-            Else
+            If Not Me.IsColumnNull("CodDep_Res") Then
                 infoData.CodDep_Res = Me.CodDep_Res
             End If
 
-            If Me.IsColumnNull("NumReintegracao_Res") Then
-                Me.SetColumnNull("NumReintegracao_Res")
-            Else
+            If Not Me.IsColumnNull("NumReintegracao_Res") Then
                 infoData.NumReintegracao_Res = Me.NumReintegracao_Res
             End If
 
-            If Me.IsColumnNull("NumSeqAvPr_Res") Then
-                Me.SetColumnNull("NumSeqAvPr_Res")
-            Else
+            If Not Me.IsColumnNull("NumSeqAvPr_Res") Then
                 infoData.NumSeqAvPr_Res = Me.NumSeqAvPr_Res
             End If
 
             infoData.DataProjetada_Res = Me.DataProjetada_Res
 
-            If Me.IsColumnNull("BaseBrutaIRRF_Res") Then
-                Me.SetColumnNull("BaseBrutaIRRF_Res")
-            Else
+            If Not Me.IsColumnNull("BaseBrutaIRRF_Res") Then
                 infoData.BaseBrutaIRRF_Res = Me.BaseBrutaIRRF_Res
             End If
 
-            If Me.IsColumnNull("VlrDedIRRFPensao_Res") Then
-                Me.SetColumnNull("VlrDedIRRFPensao_Res")
-            Else
+            If Not Me.IsColumnNull("VlrDedIRRFPensao_Res") Then
                 infoData.VlrDedIRRFPensao_Res = Me.VlrDedIRRFPensao_Res
             End If
 
-            If Me.IsColumnNull("IndicaCalculoIRRF_Res") Then
-                Me.SetColumnNull("IndicaCalculoIRRF_Res")
-            Else
+            If Not Me.IsColumnNull("IndicaCalculoIRRF_Res") Then
                 infoData.IndicaCalculoIRRF_Res = Me.IndicaCalculoIRRF_Res
             End If
 
-            If Me.IsColumnNull("BaseBrutaIRRFDecterc_Res") Then
-                Me.SetColumnNull("BaseBrutaIRRFDecterc_Res")
-            Else
+            If Not Me.IsColumnNull("BaseBrutaIRRFDecterc_Res") Then
                 infoData.BaseBrutaIRRFDecterc_Res = Me.BaseBrutaIRRFDecterc_Res
             End If
 
-            If Me.IsColumnNull("VlrDedIRRFPensaoDecterc_Res") Then
-                Me.SetColumnNull("VlrDedIRRFPensaoDecterc_Res")
-            Else
+            If Not Me.IsColumnNull("VlrDedIRRFPensaoDecterc_Res") Then
                 infoData.VlrDedIRRFPensaoDecterc_Res = Me.VlrDedIRRFPensaoDecterc_Res
             End If
 
-            If Me.IsColumnNull("VlrDedIRRFDependente_Res") Then
-                Me.SetColumnNull("VlrDedIRRFDependente_Res")
-            Else
+            If Not Me.IsColumnNull("VlrDedIRRFDependente_Res") Then
                 infoData.VlrDedIRRFDependente_Res = Me.VlrDedIRRFDependente_Res
             End If
         End If

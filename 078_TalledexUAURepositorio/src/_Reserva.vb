@@ -3975,101 +3975,65 @@ Public MustInherit Class _Reserva
 				objInfo.Num_rsv = Me.Num_rsv
 				' For nullable columns, the value is copied only when the column is not NULL.
 				' Reading a NULL through the typed property is avoided.
-				If Me.IsColumnNull("CodDvg_rsv") Then
-					Me.SetColumnNull("CodDvg_rsv")
-				Else
+				If Not Me.IsColumnNull("CodDvg_rsv") Then
 					objInfo.CodDvg_rsv = Me.CodDvg_rsv
 				End If
 				objInfo.Vendedor_rsv = Me.Vendedor_rsv
 				objInfo.Login_rsv = Me.Login_rsv
 				objInfo.Data_rsv = Me.Data_rsv
 				objInfo.Periodo_rsv = Me.Periodo_rsv
-				If Me.IsColumnNull("Cliente_rsv") Then
-					Me.SetColumnNull("Cliente_rsv")
-				Else
+				If Not Me.IsColumnNull("Cliente_rsv") Then
 					objInfo.Cliente_rsv = Me.Cliente_rsv
 				End If
 				objInfo.Fone_rsv = Me.Fone_rsv
 				objInfo.TempoIndet_rsv = Me.TempoIndet_rsv
 				objInfo.Status_rsv = Me.Status_rsv
-				If Me.IsColumnNull("NumProposta_rsv") Then
-					Me.SetColumnNull("NumProposta_rsv")
-				Else
+				If Not Me.IsColumnNull("NumProposta_rsv") Then
 					objInfo.NumProposta_rsv = Me.NumProposta_rsv
 				End If
-				If Me.IsColumnNull("DataConfir_rsv") Then
-					Me.SetColumnNull("DataConfir_rsv")
-				Else
+				If Not Me.IsColumnNull("DataConfir_rsv") Then
 					objInfo.DataConfir_rsv = Me.DataConfir_rsv
 				End If
-				If Me.IsColumnNull("UsrConfir_rsv") Then
-					Me.SetColumnNull("UsrConfir_rsv")
-				Else
+				If Not Me.IsColumnNull("UsrConfir_rsv") Then
 					objInfo.UsrConfir_rsv = Me.UsrConfir_rsv
 				End If
-				If Me.IsColumnNull("UsrCancel_rsv") Then
-					Me.SetColumnNull("UsrCancel_rsv")
-				Else
+				If Not Me.IsColumnNull("UsrCancel_rsv") Then
 					objInfo.UsrCancel_rsv = Me.UsrCancel_rsv
 				End If
-				If Me.IsColumnNull("DataCancel_rsv") Then
-					Me.SetColumnNull("DataCancel_rsv")
-				Else
+				If Not Me.IsColumnNull("DataCancel_rsv") Then
 					objInfo.DataCancel_rsv = Me.DataCancel_rsv
 				End If
-				If Me.IsColumnNull("Anexos_rsv") Then
-					Me.SetColumnNull("Anexos_rsv")
-				Else
+				If Not Me.IsColumnNull("Anexos_rsv") Then
 					objInfo.Anexos_rsv = Me.Anexos_rsv
 				End If
-				If Me.IsColumnNull("NumConf_rsv") Then
-					Me.SetColumnNull("NumConf_rsv")
-				Else
+				If Not Me.IsColumnNull("NumConf_rsv") Then
 					objInfo.NumConf_rsv = Me.NumConf_rsv
 				End If
-				If Me.IsColumnNull("CodPesConfir_rsv") Then
-					Me.SetColumnNull("CodPesConfir_rsv")
-				Else
+				If Not Me.IsColumnNull("CodPesConfir_rsv") Then
 					objInfo.CodPesConfir_rsv = Me.CodPesConfir_rsv
 				End If
-				If Me.IsColumnNull("GeraTaxaReserva_rsv") Then
-					Me.SetColumnNull("GeraTaxaReserva_rsv")
-				Else
+				If Not Me.IsColumnNull("GeraTaxaReserva_rsv") Then
 					objInfo.GeraTaxaReserva_rsv = Me.GeraTaxaReserva_rsv
 				End If
-				If Me.IsColumnNull("ValReserva_rsv") Then
-					Me.SetColumnNull("ValReserva_rsv")
-				Else
+				If Not Me.IsColumnNull("ValReserva_rsv") Then
 					objInfo.ValReserva_rsv = Me.ValReserva_rsv
 				End If
-				If Me.IsColumnNull("ReservaPaga_rsv") Then
-					Me.SetColumnNull("ReservaPaga_rsv")
-				Else
+				If Not Me.IsColumnNull("ReservaPaga_rsv") Then
 					objInfo.ReservaPaga_rsv = Me.ReservaPaga_rsv
 				End If
-				If Me.IsColumnNull("Banco_rsv") Then
-					Me.SetColumnNull("Banco_rsv")
-				Else
+				If Not Me.IsColumnNull("Banco_rsv") Then
 					objInfo.Banco_rsv = Me.Banco_rsv
 				End If
-				If Me.IsColumnNull("Conta_rsv") Then
-					Me.SetColumnNull("Conta_rsv")
-				Else
+				If Not Me.IsColumnNull("Conta_rsv") Then
 					objInfo.Conta_rsv = Me.Conta_rsv
 				End If
-				If Me.IsColumnNull("NumEs_rsv") Then
-					Me.SetColumnNull("NumEs_rsv")
-				Else
+				If Not Me.IsColumnNull("NumEs_rsv") Then
 					objInfo.NumEs_rsv = Me.NumEs_rsv
 				End If
-				If Me.IsColumnNull("EntSai_rsv") Then
-					Me.SetColumnNull("EntSai_rsv")
-				Else
+				If Not Me.IsColumnNull("EntSai_rsv") Then
 					objInfo.EntSai_rsv = Me.EntSai_rsv
 				End If
-				If Me.IsColumnNull("DataCad_rsv") Then
-					Me.SetColumnNull("DataCad_rsv")
-				Else
+				If Not Me.IsColumnNull("DataCad_rsv") Then
 					objInfo.DataCad_rsv = Me.DataCad_rsv
 				End If
 			End If

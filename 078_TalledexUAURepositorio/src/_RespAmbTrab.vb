@@ -1322,14 +1322,10 @@ Public Function GetInfoData() As RespAmbTrabInfo
         objRespAmbTrabInfo.NumCapRH_ResAmbTr = Me.NumCapRH_ResAmbTr
         objRespAmbTrabInfo.CodResp_ResAmbTr = Me.CodResp_ResAmbTr
         objRespAmbTrabInfo.DataInicio_ResAmbTr = Me.DataInicio_ResAmbTr
-        If (Me.IsColumnNull(ColumnNames.DataTermino_ResAmbTr)) Then
-            Me.SetColumnNull(ColumnNames.DataTermino_ResAmbTr)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.DataTermino_ResAmbTr) Then
             objRespAmbTrabInfo.DataTermino_ResAmbTr = Me.DataTermino_ResAmbTr
         End If
-        If (Me.IsColumnNull(ColumnNames.NisResp_ResAmbTr)) Then
-            Me.SetColumnNull(ColumnNames.NisResp_ResAmbTr)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.NisResp_ResAmbTr) Then
             objRespAmbTrabInfo.NisResp_ResAmbTr = Me.NisResp_ResAmbTr
         End If
         objRespAmbTrabInfo.DataAlt_ResAmbTr = Me.DataAlt_ResAmbTr

@@ -1755,9 +1755,7 @@ Public MustInherit Class _RespostasQuest
             objRespostasQuestInfo.NumForm_Resp = NumForm_Resp
             ' When Observ_Resp is null in the row, the info object's Observ_Resp is left
             ' unassigned.
-            If MyBase.IsColumnNull(ColumnNames.Observ_Resp) Then
-                MyBase.SetColumnNull(ColumnNames.Observ_Resp)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Observ_Resp) Then
                 objRespostasQuestInfo.Observ_Resp = Observ_Resp
             End If
             objRespostasQuestInfo.IdentQuest_Resp = IdentQuest_Resp

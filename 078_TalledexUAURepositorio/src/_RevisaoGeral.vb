@@ -755,33 +755,25 @@ Public MustInherit Class _RevisaoGeral
 							
 				' For the four nullable columns, the info field is set only when the column
 				' holds a value. A null column leaves the info field at its default.
-				If Me.IsColumnNull("FreqDia_RevGer") Then
-					MyBase.SetColumnNull("FreqDia_RevGer")
-				Else
+				If Not Me.IsColumnNull("FreqDia_RevGer") Then
 					.FreqDia_RevGer = Me.FreqDia_RevGer
 
 				End If
 					
 					
-				If Me.IsColumnNull("AntDia_RevGer") Then
-					MyBase.SetColumnNull("AntDia_RevGer")
-				Else
+				If Not Me.IsColumnNull("AntDia_RevGer") Then
 					.AntDia_RevGer = Me.AntDia_RevGer
 
 				End If
 					
 					
-				If Me.IsColumnNull("Instrucao_RevGer") Then
-					MyBase.SetColumnNull("Instrucao_RevGer")
-				Else
+				If Not Me.IsColumnNull("Instrucao_RevGer") Then
 					.Instrucao_RevGer = Me.Instrucao_RevGer
 
 				End If
 					
 					
-				If Me.IsColumnNull("Anexos_RevGer") Then
-					MyBase.SetColumnNull("Anexos_RevGer")
-				Else
+				If Not Me.IsColumnNull("Anexos_RevGer") Then
 					.Anexos_RevGer = Me.Anexos_RevGer
 
 				End If

@@ -814,22 +814,15 @@ Public MustInherit Class _RevisaoPatrimonio
             objRevisaoPatrimonioInfo.AntUtilizacao_RevPat = AntUtilizacao_RevPat
 
             ' When the column is null the info field is left unassigned and keeps its default.
-            ' The SetColumnNull call acts on this entity's own row, not on the info object.
-            If MyBase.IsColumnNull("FreqDia_RevPat") Then
-                MyBase.SetColumnNull("FreqDia_RevPat")
-            Else
+            If Not MyBase.IsColumnNull("FreqDia_RevPat") Then
                 objRevisaoPatrimonioInfo.FreqDia_RevPat = FreqDia_RevPat
             End If
 
-            If MyBase.IsColumnNull("AntDia_RevPat") Then
-                MyBase.SetColumnNull("AntDia_RevPat")
-            Else
+            If Not MyBase.IsColumnNull("AntDia_RevPat") Then
                 objRevisaoPatrimonioInfo.AntDia_RevPat = AntDia_RevPat
             End If
 
-            If MyBase.IsColumnNull("Instrucao_RevPat") Then
-                MyBase.SetColumnNull("Instrucao_RevPat")
-            Else
+            If Not MyBase.IsColumnNull("Instrucao_RevPat") Then
                 objRevisaoPatrimonioInfo.Instrucao_RevPat = Instrucao_RevPat
             End If
 
@@ -839,9 +832,7 @@ Public MustInherit Class _RevisaoPatrimonio
             objRevisaoPatrimonioInfo.Anexos_RevPat = Anexos_RevPat
             objRevisaoPatrimonioInfo.DataAlt_RevPat = DataAlt_RevPat
 
-            If MyBase.IsColumnNull("UsrAlt_RevPat") Then
-                MyBase.SetColumnNull("UsrAlt_RevPat")
-            Else
+            If Not MyBase.IsColumnNull("UsrAlt_RevPat") Then
                 objRevisaoPatrimonioInfo.UsrAlt_RevPat = UsrAlt_RevPat
             End If
         End If

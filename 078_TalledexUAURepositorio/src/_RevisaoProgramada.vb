@@ -1551,44 +1551,28 @@ Public MustInherit Class _RevisaoProgramada
 				objRevisaoProgramadaInfo.Programacao_RevProg = Programacao_RevProg
 		' A null column leaves the matching Info field at its default value. The same holds for
 		' each optional column below.
-		If IsColumnNull("Prioridade_RevProg") THEN
-			MyBase.SetColumnNull("Prioridade_RevProg")
-		Else
+		If Not IsColumnNull("Prioridade_RevProg") Then
 			objRevisaoProgramadaInfo.Prioridade_RevProg = Prioridade_RevProg
 		End If
-		If IsColumnNull("DataPrevista_RevProg") THEN
-			MyBase.SetColumnNull("DataPrevista_RevProg")
-		Else
+		If Not IsColumnNull("DataPrevista_RevProg") Then
 			objRevisaoProgramadaInfo.DataPrevista_RevProg = DataPrevista_RevProg
 		End If
-		If IsColumnNull("DataInicio_RevProg") THEN
-			MyBase.SetColumnNull("DataInicio_RevProg")
-		Else
+		If Not IsColumnNull("DataInicio_RevProg") Then
 			objRevisaoProgramadaInfo.DataInicio_RevProg = DataInicio_RevProg
 		End If
-		If IsColumnNull("DataTermino_RevProg") THEN
-			MyBase.SetColumnNull("DataTermino_RevProg")
-		Else
+		If Not IsColumnNull("DataTermino_RevProg") Then
 			objRevisaoProgramadaInfo.DataTermino_RevProg = DataTermino_RevProg
 		End If
-		If IsColumnNull("HodometroParada_RevProg") THEN
-			MyBase.SetColumnNull("HodometroParada_RevProg")
-		Else
+		If Not IsColumnNull("HodometroParada_RevProg") Then
 			objRevisaoProgramadaInfo.HodometroParada_RevProg = HodometroParada_RevProg
 		End If
-		If IsColumnNull("HodometroRetorno_RevProg") THEN
-			MyBase.SetColumnNull("HodometroRetorno_RevProg")
-		Else
+		If Not IsColumnNull("HodometroRetorno_RevProg") Then
 			objRevisaoProgramadaInfo.HodometroRetorno_RevProg = HodometroRetorno_RevProg
 		End If
-		If IsColumnNull("ValorPrevisto_RevProg") THEN
-			MyBase.SetColumnNull("ValorPrevisto_RevProg")
-		Else
+		If Not IsColumnNull("ValorPrevisto_RevProg") Then
 			objRevisaoProgramadaInfo.ValorPrevisto_RevProg = ValorPrevisto_RevProg
 		End If
-		If IsColumnNull("Status_RevProg") THEN
-			MyBase.SetColumnNull("Status_RevProg")
-		Else
+		If Not IsColumnNull("Status_RevProg") Then
 			objRevisaoProgramadaInfo.Status_RevProg = Status_RevProg
 		End If
 				objRevisaoProgramadaInfo.DataAlt_RevProg = DataAlt_RevProg

@@ -1007,16 +1007,11 @@ Public MustInherit Class _RiscoAmbTrabFunc
 
 				objRiscoAmbTrabFuncInfo.TipoTabela_RiscAmb = Me.TipoTabela_RiscAmb
 		  ' For a null IntConc_RiscAmb, TecMedicao_RiscAmb or DataAltExp_RiscAmb, the info field
-		  ' is left at its default. SetColumnNull acts on this entity's row, not on the info
-		  ' object.
-		  If Me.IsColumnNull("IntConc_RiscAmb") Then
-				Me.SetColumnNull("IntConc_RiscAmb")
-		  Else
+		  ' is left at its default.
+		  If Not Me.IsColumnNull("IntConc_RiscAmb") Then
 				objRiscoAmbTrabFuncInfo.IntConc_RiscAmb = Me.IntConc_RiscAmb
 		  End If
-		  If Me.IsColumnNull("TecMedicao_RiscAmb") Then
-				Me.SetColumnNull("TecMedicao_RiscAmb")
-		  Else
+		  If Not Me.IsColumnNull("TecMedicao_RiscAmb") Then
 				objRiscoAmbTrabFuncInfo.TecMedicao_RiscAmb = Me.TecMedicao_RiscAmb
 		  End If
 
@@ -1027,9 +1022,7 @@ Public MustInherit Class _RiscoAmbTrabFunc
 				objRiscoAmbTrabFuncInfo.DataAlt_RiscAmb = Me.DataAlt_RiscAmb
 
 				objRiscoAmbTrabFuncInfo.UsrAlt_RiscAmb = Me.UsrAlt_RiscAmb
-		  If Me.IsColumnNull("DataAltExp_RiscAmb") Then
-				Me.SetColumnNull("DataAltExp_RiscAmb")
-		  Else
+		  If Not Me.IsColumnNull("DataAltExp_RiscAmb") Then
 				objRiscoAmbTrabFuncInfo.DataAltExp_RiscAmb = Me.DataAltExp_RiscAmb
 		  End If
 		End If

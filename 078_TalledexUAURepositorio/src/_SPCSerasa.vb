@@ -1024,9 +1024,7 @@ If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.D
        ' When the column is NULL, the info field is not assigned and keeps the default of a new
        ' SPCSerasaInfo. The same applies to UsrBaixa_spc, DataBaixa_spc and RastreioEnvio_spc
        ' below.
-       If Me.IsColumnNull("TipoPar_spc") Then
-         Me.SetColumnNull("TipoPar_spc")
-       Else 
+       If Not Me.IsColumnNull("TipoPar_spc") Then
          objSPCSerasaInfo.TipoPar_spc = Me.TipoPar_spc
        End If
        objSPCSerasaInfo.NumParc_spc = Me.NumParc_spc
@@ -1036,22 +1034,16 @@ If Not CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF AndAlso Not CType(Me.D
        objSPCSerasaInfo.CodPes_spc = Me.CodPes_spc
        objSPCSerasaInfo.DataCad_spc = Me.DataCad_spc
        objSPCSerasaInfo.Status_spc = Me.Status_spc
-       If Me.IsColumnNull("UsrBaixa_spc") Then
-         Me.SetColumnNull("UsrBaixa_spc")
-       Else 
+       If Not Me.IsColumnNull("UsrBaixa_spc") Then
          objSPCSerasaInfo.UsrBaixa_spc = Me.UsrBaixa_spc
        End If
-       If Me.IsColumnNull("DataBaixa_spc") Then
-         Me.SetColumnNull("DataBaixa_spc")
-       Else 
+       If Not Me.IsColumnNull("DataBaixa_spc") Then
          objSPCSerasaInfo.DataBaixa_spc = Me.DataBaixa_spc
        End If
        objSPCSerasaInfo.DataVenc_spc = Me.DataVenc_spc
        objSPCSerasaInfo.EnviadoPara_spc = Me.EnviadoPara_spc
        objSPCSerasaInfo.NovoIdContrato_spc = Me.NovoIdContrato_spc
-       If Me.IsColumnNull("RastreioEnvio_spc") Then
-         Me.SetColumnNull("RastreioEnvio_spc")
-       Else 
+       If Not Me.IsColumnNull("RastreioEnvio_spc") Then
          objSPCSerasaInfo.RastreioEnvio_spc = Me.RastreioEnvio_spc
        End If
 End If

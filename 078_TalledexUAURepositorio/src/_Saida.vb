@@ -3046,16 +3046,11 @@ Public MustInherit Class _Saida
             objSaidaInfo.Ins_sai = Me.Ins_sai
             objSaidaInfo.NumProc_sai = Me.NumProc_sai
             objSaidaInfo.NumRequisicao_Sai = Me.NumRequisicao_Sai
-            ' For a null column, the info field is left at its default. The SetColumnNull call
-            ' acts on this entity's column, which is already null.
-            If (Me.IsColumnNull("NumOC_sai")) Then
-                Me.SetColumnNull("NumOC_sai")
-            Else
+            ' For a null column, the info field is left at its default.
+            If Not Me.IsColumnNull("NumOC_sai") Then
                 objSaidaInfo.NumOC_sai = Me.NumOC_sai
             End If
-            If (Me.IsColumnNull("NumCot_sai")) Then
-                Me.SetColumnNull("NumCot_sai")
-            Else
+            If Not Me.IsColumnNull("NumCot_sai") Then
                 objSaidaInfo.NumCot_sai = Me.NumCot_sai
             End If
             objSaidaInfo.ControlaEst_sai = Me.ControlaEst_sai
@@ -3063,44 +3058,28 @@ Public MustInherit Class _Saida
             objSaidaInfo.ValPrecoUnit_sai = Me.ValPrecoUnit_sai
             objSaidaInfo.DataCad_sai = Me.DataCad_sai
             objSaidaInfo.UsrCad_sai = Me.UsrCad_sai
-            If (Me.IsColumnNull("DocFiscal_sai")) Then
-                Me.SetColumnNull("DocFiscal_sai")
-            Else
+            If Not Me.IsColumnNull("DocFiscal_sai") Then
                 objSaidaInfo.DocFiscal_sai = Me.DocFiscal_sai
             End If
-            If (Me.IsColumnNull("Cap_Sai")) Then
-                Me.SetColumnNull("Cap_Sai")
-            Else
+            If Not Me.IsColumnNull("Cap_Sai") Then
                 objSaidaInfo.Cap_Sai = Me.Cap_Sai
             End If
-            If (Me.IsColumnNull("HistLanc_Sai")) Then
-                Me.SetColumnNull("HistLanc_Sai")
-            Else
+            If Not Me.IsColumnNull("HistLanc_Sai") Then
                 objSaidaInfo.HistLanc_Sai = Me.HistLanc_Sai
             End If
-            If (Me.IsColumnNull("CodLocArm_Sai")) Then
-                Me.SetColumnNull("CodLocArm_Sai")
-            Else
+            If Not Me.IsColumnNull("CodLocArm_Sai") Then
                 objSaidaInfo.CodLocArm_Sai = Me.CodLocArm_Sai
             End If
-            If (Me.IsColumnNull("ProdUnid_Sai")) Then
-                Me.SetColumnNull("ProdUnid_Sai")
-            Else
+            If Not Me.IsColumnNull("ProdUnid_Sai") Then
                 objSaidaInfo.ProdUnid_Sai = Me.ProdUnid_Sai
             End If
-            If (Me.IsColumnNull("NumPerUnid_Sai")) Then
-                Me.SetColumnNull("NumPerUnid_Sai")
-            Else
+            If Not Me.IsColumnNull("NumPerUnid_Sai") Then
                 objSaidaInfo.NumPerUnid_Sai = Me.NumPerUnid_Sai
             End If
-            If (Me.IsColumnNull("CodUn_Sai")) Then
-                Me.SetColumnNull("CodUn_Sai")
-            Else
+            If Not Me.IsColumnNull("CodUn_Sai") Then
                 objSaidaInfo.CodUn_Sai = Me.CodUn_Sai
             End If
-            If (Me.IsColumnNull("NumDev_sai")) Then
-                Me.SetColumnNull("NumDev_sai")
-            Else
+            If Not Me.IsColumnNull("NumDev_sai") Then
                 objSaidaInfo.NumDev_sai = Me.NumDev_sai
             End If
         End If

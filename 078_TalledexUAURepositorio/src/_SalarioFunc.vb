@@ -1122,23 +1122,17 @@ Public MustInherit Class _SalarioFunc
 			obj.Num_SalF = Me.Num_SalF
 			' For the nullable columns, a null value leaves the matching field of obj unassigned
 			' rather than copying a default.
-			If Me.IsColumnNull("NumCapRH_SalF") Then
-				Me.SetColumnNull("NumCapRH_SalF")
-			Else
+			If Not Me.IsColumnNull("NumCapRH_SalF") Then
 				obj.NumCapRH_SalF = Me.NumCapRH_SalF
 			End If
 			obj.Renda_SalF = Me.Renda_SalF
 			obj.Moeda_SalF = Me.Moeda_SalF
 			obj.UsrCad_SalF = Me.UsrCad_SalF
 			obj.DataCad_SalF = Me.DataCad_SalF
-			If Me.IsColumnNull("UsrAlt_SalF") Then
-				Me.SetColumnNull("UsrAlt_SalF")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_SalF") Then
 				obj.UsrAlt_SalF = Me.UsrAlt_SalF
 			End If
-			If Me.IsColumnNull("DataAlt_SalF") Then
-				Me.SetColumnNull("DataAlt_SalF")
-			Else
+			If Not Me.IsColumnNull("DataAlt_SalF") Then
 				obj.DataAlt_SalF = Me.DataAlt_SalF
 			End If
 		End If

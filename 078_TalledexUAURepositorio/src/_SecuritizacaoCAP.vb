@@ -1262,94 +1262,58 @@ Public MustInherit Class _SecuritizacaoCAP
 			objInfo.NumSec_sca = NumSec_sca
 			' For a NULL column the info member is left as a new SecuritizacaoCAPInfo has it,
 			' instead of receiving a value.
-			If MyBase.IsColumnNull(ColumnNames.CapPrincipal_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapPrincipal_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapPrincipal_sca) Then
 				objInfo.CapPrincipal_sca = CapPrincipal_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapJuros_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapJuros_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapJuros_sca) Then
 				objInfo.CapJuros_sca = CapJuros_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapCorrecao_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapCorrecao_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapCorrecao_sca) Then
 				objInfo.CapCorrecao_sca = CapCorrecao_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapMulta_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapMulta_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapMulta_sca) Then
 				objInfo.CapMulta_sca = CapMulta_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapJurosAtr_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapJurosAtr_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapJurosAtr_sca) Then
 				objInfo.CapJurosAtr_sca = CapJurosAtr_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapCorrecaoAtr_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapCorrecaoAtr_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapCorrecaoAtr_sca) Then
 				objInfo.CapCorrecaoAtr_sca = CapCorrecaoAtr_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapAcrescimo_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapAcrescimo_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapAcrescimo_sca) Then
 				objInfo.CapAcrescimo_sca = CapAcrescimo_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapDesconto_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapDesconto_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapDesconto_sca) Then
 				objInfo.CapDesconto_sca = CapDesconto_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapDescontoAntec_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapDescontoAntec_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapDescontoAntec_sca) Then
 				objInfo.CapDescontoAntec_sca = CapDescontoAntec_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapTaxaBol_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapTaxaBol_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapTaxaBol_sca) Then
 				objInfo.CapTaxaBol_sca = CapTaxaBol_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapDescontoCusta_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapDescontoCusta_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapDescontoCusta_sca) Then
 				objInfo.CapDescontoCusta_sca = CapDescontoCusta_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapRepasse_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapRepasse_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapRepasse_sca) Then
 				objInfo.CapRepasse_sca = CapRepasse_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapDescontoCondicional_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapDescontoCondicional_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapDescontoCondicional_sca) Then
 				objInfo.CapDescontoCondicional_sca = CapDescontoCondicional_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapPrincipalFluxoPGTO_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapPrincipalFluxoPGTO_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapPrincipalFluxoPGTO_sca) Then
 				objInfo.CapPrincipalFluxoPGTO_sca = CapPrincipalFluxoPGTO_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapJurosFluxoPGTO_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapJurosFluxoPGTO_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapJurosFluxoPGTO_sca) Then
 				objInfo.CapJurosFluxoPGTO_sca = CapJurosFluxoPGTO_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapCorrecaoFluxoPGTO_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapCorrecaoFluxoPGTO_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapCorrecaoFluxoPGTO_sca) Then
 				objInfo.CapCorrecaoFluxoPGTO_sca = CapCorrecaoFluxoPGTO_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapMultaFluxoPGTO_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapMultaFluxoPGTO_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapMultaFluxoPGTO_sca) Then
 				objInfo.CapMultaFluxoPGTO_sca = CapMultaFluxoPGTO_sca
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CapJurosAtrFluxoPGTO_sca) Then
-				MyBase.SetColumnNull(ColumnNames.CapJurosAtrFluxoPGTO_sca)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CapJurosAtrFluxoPGTO_sca) Then
 				objInfo.CapJurosAtrFluxoPGTO_sca = CapJurosAtrFluxoPGTO_sca
 			End If
 		End If

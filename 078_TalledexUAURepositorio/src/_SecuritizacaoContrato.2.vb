@@ -635,15 +635,11 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 
             ' For optional columns that are null in the row, the matching info property is not
             ' assigned and keeps its default value.
-            If IsColumnNull("Anexos_sec") Then
-                SetColumnNull("Anexos_sec")
-            Else
+            If Not IsColumnNull("Anexos_sec") Then
                 objSecuritizacaoContratoInfoData.Anexos_sec = Anexos_sec
             End If
 
-            If IsColumnNull("Identificador_sec") Then
-                SetColumnNull("Identificador_sec")
-            Else
+            If Not IsColumnNull("Identificador_sec") Then
                 objSecuritizacaoContratoInfoData.Identificador_sec = Identificador_sec
             End If
 
@@ -651,9 +647,7 @@ Partial Public MustInherit Class _SecuritizacaoContrato
             ' in AddNew.
             objSecuritizacaoContratoInfoData.Descricao_sec = Descricao_sec
 
-            If IsColumnNull("Empresa_sec") Then
-                SetColumnNull("Empresa_sec")
-            Else
+            If Not IsColumnNull("Empresa_sec") Then
                 objSecuritizacaoContratoInfoData.Empresa_sec = Empresa_sec
             End If
 
@@ -679,21 +673,15 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 
             objSecuritizacaoContratoInfoData.Reajuste_sec = Reajuste_sec
 
-            If IsColumnNull("Securitizadora_sec") Then
-                SetColumnNull("Securitizadora_sec")
-            Else
+            If Not IsColumnNull("Securitizadora_sec") Then
                 objSecuritizacaoContratoInfoData.Securitizadora_sec = Securitizadora_sec
             End If
 
-            If IsColumnNull("EmissorHipotecario_sec") Then
-                SetColumnNull("EmissorHipotecario_sec")
-            Else
+            If Not IsColumnNull("EmissorHipotecario_sec") Then
                 objSecuritizacaoContratoInfoData.EmissorHipotecario_sec = EmissorHipotecario_sec
             End If
 
-            If IsColumnNull("Banco_sec") Then
-                SetColumnNull("Banco_sec")
-            Else
+            If Not IsColumnNull("Banco_sec") Then
                 objSecuritizacaoContratoInfoData.Banco_sec = Banco_sec
             End If
 
@@ -705,15 +693,11 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 
             objSecuritizacaoContratoInfoData.DataInicioJuros_sec = DataInicioJuros_sec
 
-            If IsColumnNull("Agencia_sec") Then
-                SetColumnNull("Agencia_sec")
-            Else
+            If Not IsColumnNull("Agencia_sec") Then
                 objSecuritizacaoContratoInfoData.Agencia_sec = Agencia_sec
             End If
 
-            If IsColumnNull("Conta_sec") Then
-                SetColumnNull("Conta_sec")
-            Else
+            If Not IsColumnNull("Conta_sec") Then
                 objSecuritizacaoContratoInfoData.Conta_sec = Conta_sec
             End If
 
@@ -721,61 +705,41 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 
             objSecuritizacaoContratoInfoData.DataInicioCorrecao_sec = DataInicioCorrecao_sec
 
-            If IsColumnNull("TxJurosAtraso_sec") Then
-                SetColumnNull("TxJurosAtraso_sec")
-            Else
+            If Not IsColumnNull("TxJurosAtraso_sec") Then
                 objSecuritizacaoContratoInfoData.TxJurosAtraso_sec = TxJurosAtraso_sec
             End If
 
-            If IsColumnNull("TxMulta_sec") Then
-                SetColumnNull("TxMulta_sec")
-            Else
+            If Not IsColumnNull("TxMulta_sec") Then
                 objSecuritizacaoContratoInfoData.TxMulta_sec = TxMulta_sec
             End If
 
-            If IsColumnNull("TipoFluxoPagamento_sec") Then
-                SetColumnNull("TipoFluxoPagamento_sec")
-            Else
+            If Not IsColumnNull("TipoFluxoPagamento_sec") Then
                 objSecuritizacaoContratoInfoData.TipoFluxoPagamento_sec = TipoFluxoPagamento_sec
             End If
 
-            If IsColumnNull("ItemProc_sec") Then
-                SetColumnNull("ItemProc_sec")
-            Else
+            If Not IsColumnNull("ItemProc_sec") Then
                 objSecuritizacaoContratoInfoData.ItemProc_sec = ItemProc_sec
             End If
 
-            If IsColumnNull("CapPgto_sec") Then
-                SetColumnNull("CapPgto_sec")
-            Else
+            If Not IsColumnNull("CapPgto_sec") Then
                 objSecuritizacaoContratoInfoData.CapPgto_sec = CapPgto_sec
             End If
 
-            If IsColumnNull("CodigoCmf_sec") Then
-                SetColumnNull("CodigoCmf_sec")
-            Else
+            If Not IsColumnNull("CodigoCmf_sec") Then
                 objSecuritizacaoContratoInfoData.CodigoCmf_sec = CodigoCmf_sec
             End If
-            If IsColumnNull("CapContrato_sec") Then
-                SetColumnNull("CapContrato_sec")
-            Else
+            If Not IsColumnNull("CapContrato_sec") Then
                 objSecuritizacaoContratoInfoData.CapContrato_sec = CapContrato_sec
             End If
 
-            If IsColumnNull("HistLancFluxoPGTO_sec") Then
-                SetColumnNull("HistLancFluxoPGTO_sec")
-            Else
+            If Not IsColumnNull("HistLancFluxoPGTO_sec") Then
                 objSecuritizacaoContratoInfoData.HistLancFluxoPGTO_sec = HistLancFluxoPGTO_sec
             End If
-            If IsColumnNull("HistLancContrato_sec") Then
-                SetColumnNull("HistLancContrato_sec")
-            Else
+            If Not IsColumnNull("HistLancContrato_sec") Then
                 objSecuritizacaoContratoInfoData.HistLancContrato_sec = HistLancContrato_sec
             End If
 
-            If IsColumnNull("ObraProc_sec") Then
-                SetColumnNull("ObraProc_sec")
-            Else
+            If Not IsColumnNull("ObraProc_sec") Then
                 objSecuritizacaoContratoInfoData.ObraProc_sec = ObraProc_sec
             End If
 

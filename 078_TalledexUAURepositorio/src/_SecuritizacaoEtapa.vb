@@ -708,9 +708,7 @@ Public MustInherit Class _SecuritizacaoEtapa
 			obj.NumCat_SecEt = Me.NumCat_SecEt
 			' When the column is null, obj's NumCatTAC_SecEt is left unassigned. The same holds
 			' for UsrAlt_SecEt and DataAlt_SecET below.
-			If Me.IsColumnNull("NumCatTAC_SecEt") Then
-				SetColumnNull("NumCatTAC_SecEt")
-			Else
+			If Not Me.IsColumnNull("NumCatTAC_SecEt") Then
 				obj.NumCatTAC_SecEt = Me.NumCatTAC_SecEt
 			End If
 			obj.TxBanco_SecEt = Me.TxBanco_SecEt
@@ -721,14 +719,10 @@ Public MustInherit Class _SecuritizacaoEtapa
 			obj.PorcRecebivel_SecEt = Me.PorcRecebivel_SecEt
 			obj.UsrCad_SecEt = Me.UsrCad_SecEt
 			obj.DataCad_SecEt = Me.DataCad_SecEt
-			If Me.IsColumnNull("UsrAlt_SecEt") Then
-				SetColumnNull("UsrAlt_SecEt")
-			Else
+			If Not Me.IsColumnNull("UsrAlt_SecEt") Then
 				obj.UsrAlt_SecEt = Me.UsrAlt_SecEt
 			End If
-			If Me.IsColumnNull("DataAlt_SecET") Then
-				SetColumnNull("DataAlt_SecET")
-			Else
+			If Not Me.IsColumnNull("DataAlt_SecET") Then
 				obj.DataAlt_SecET = Me.DataAlt_SecET
 			End If
 			

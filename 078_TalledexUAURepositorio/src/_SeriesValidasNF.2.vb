@@ -203,27 +203,19 @@ Partial Public Class _SeriesValidasNF
         If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
             obj.Serie_sv = Me.Serie_sv
-            If Me.IsColumnNull("Icms_sv") Then
-                Me.SetColumnNull("Icms_sv")
-            Else
+            If Not Me.IsColumnNull("Icms_sv") Then
                 obj.Icms_sv = Me.Icms_sv
             End If
             obj.AtInat_sv = Me.AtInat_sv
             obj.UsoPara_sv = Me.UsoPara_sv
-            If Me.IsColumnNull("NumMnf_sv") Then
-                Me.SetColumnNull("NumMnf_sv")
-            Else
+            If Not Me.IsColumnNull("NumMnf_sv") Then
                 obj.NumMnf_sv = Me.NumMnf_sv
             End If
-            If Me.IsColumnNull("SubSerie_sv") Then
-                Me.SetColumnNull("SubSerie_sv")
-            Else
+            If Not Me.IsColumnNull("SubSerie_sv") Then
                 obj.SubSerie_sv = Me.SubSerie_sv
             End If
             obj.DataCad_sv = Me.DataCad_sv
-            If Me.IsColumnNull("UsrCad_sv") Then
-                Me.SetColumnNull("UsrCad_sv")
-            Else
+            If Not Me.IsColumnNull("UsrCad_sv") Then
                 obj.UsrCad_sv = Me.UsrCad_sv
             End If
         End If

@@ -1188,9 +1188,7 @@ Public MustInherit Class _ServItemManut
 			    objServItemManutInfo.NumPat_ServMnt = Me.NumPat_ServMnt 
 			    ' A null percentage is not copied, so the info object's percentage is left
 			    ' unassigned.
-			    If MyBase.IsColumnNull("PorcentServ_ServMnt") Then
-				    MyBase.SetColumnNull("PorcentServ_ServMnt")
-			    Else
+			    If Not MyBase.IsColumnNull("PorcentServ_ServMnt") Then
 			        objServItemManutInfo.PorcentServ_ServMnt = Me.PorcentServ_ServMnt 
 			    End If
 			End If    

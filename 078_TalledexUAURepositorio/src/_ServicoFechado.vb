@@ -1093,15 +1093,11 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 			objServicoFechadoInfo.Contrato_sf = Me.Contrato_sf 
 					' A null Sequencia_sf or Tipo_sf leaves the corresponding info field at its
 					' default instead of copying a value.
-					If IsColumnNull("Sequencia_sf") Then
-						Me.SetColumnNull("Sequencia_sf")
-					Else
+					If Not IsColumnNull("Sequencia_sf") Then
 						objServicoFechadoInfo.Sequencia_sf = Me.Sequencia_sf
 					End If
 			
-					If IsColumnNull("Tipo_sf") Then
-						Me.SetColumnNull("Tipo_sf")
-					Else
+					If Not IsColumnNull("Tipo_sf") Then
 						objServicoFechadoInfo.Tipo_sf = Me.Tipo_sf
 					End If
 			

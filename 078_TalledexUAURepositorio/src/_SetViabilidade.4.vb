@@ -24,81 +24,55 @@ Partial Public MustInherit Class _SetViabilidade
             info.DataCad_Set = DataCad_Set
             info.UsrCad_Set = UsrCad_Set
             ' Guard pattern for nullable columns: when the column is null, the info field is not
-            ' assigned and keeps its default. The typed property is read only in the Else branch.
-            ' New nullable columns should follow the same shape to keep that rule.
-            If IsColumnNull("DataAprov_Set") Then
-                SetColumnNull("DataAprov_Set")
-            Else
+            ' assigned and keeps its default. The typed property is read only when the column is
+            ' not null. New nullable columns should follow the same shape to keep that rule.
+            If Not IsColumnNull("DataAprov_Set") Then
                 info.DataAprov_Set = DataAprov_Set
             End If
-            If IsColumnNull("UsrAprov_Set") Then
-                SetColumnNull("UsrAprov_Set")
-            Else
+            If Not IsColumnNull("UsrAprov_Set") Then
                 info.UsrAprov_Set = UsrAprov_Set
             End If
             ' DtInicio_Set and DtFim_Set are read without a guard, unlike DataAprov_Set above.
             info.DtInicio_Set = DtInicio_Set
             info.DtFim_Set = DtFim_Set
-            If IsColumnNull("Anexos_Set") Then
-                SetColumnNull("Anexos_Set")
-            Else
+            If Not IsColumnNull("Anexos_Set") Then
                 info.Anexos_Set = Anexos_Set
             End If
             ' PorcPerm_set is read unguarded. Its lowercase "s" matches the info member, the
             ' parameter name and the column name, so any rename has to touch all of them.
             info.PorcPerm_set = PorcPerm_set
-            If IsColumnNull("VGV_Set") Then
-                SetColumnNull("VGV_Set")
-            Else
+            If Not IsColumnNull("VGV_Set") Then
                 info.VGV_Set = VGV_Set
             End If
-            If IsColumnNull("VGVLiq_Set") Then
-                SetColumnNull("VGVLiq_Set")
-            Else
+            If Not IsColumnNull("VGVLiq_Set") Then
                 info.VGVLiq_Set = VGVLiq_Set
             End If
-            If IsColumnNull("Tir_Set") Then
-                SetColumnNull("Tir_Set")
-            Else
+            If Not IsColumnNull("Tir_Set") Then
                 info.Tir_Set = Tir_Set
             End If
-            If IsColumnNull("MTir_Set") Then
-                SetColumnNull("MTir_Set")
-            Else
+            If Not IsColumnNull("MTir_Set") Then
                 info.MTir_Set = MTir_Set
             End If
             ' The two rates here are read unguarded, while MargemLiq_Set just below goes through
             ' the null check.
             info.TxAtratividade_Set = TxAtratividade_Set
             info.TxReinvestimento_Set = TxReinvestimento_Set
-            If IsColumnNull("MargemLiq_Set") Then
-                SetColumnNull("MargemLiq_Set")
-            Else
+            If Not IsColumnNull("MargemLiq_Set") Then
                 info.MargemLiq_Set = MargemLiq_Set
             End If
-            If IsColumnNull("ExpMax_Set") Then
-                SetColumnNull("ExpMax_Set")
-            Else
+            If Not IsColumnNull("ExpMax_Set") Then
                 info.ExpMax_Set = ExpMax_Set
             End If
-            If IsColumnNull("VPL_Set") Then
-                SetColumnNull("VPL_Set")
-            Else
+            If Not IsColumnNull("VPL_Set") Then
                 info.VPL_Set = VPL_Set
             End If
-            If IsColumnNull("PayBack_Set") Then
-                SetColumnNull("PayBack_Set")
-            Else
+            If Not IsColumnNull("PayBack_Set") Then
                 info.PayBack_Set = PayBack_Set
             End If
-            If IsColumnNull("PayBackMes_Set") Then
-                SetColumnNull("PayBackMes_Set")
-            Else
+            If Not IsColumnNull("PayBackMes_Set") Then
                 info.PayBackMes_Set = PayBackMes_Set
             End If
-            If IsColumnNull("ValMargemLiq_Set") Then
-                SetColumnNull("ValMargemLiq_Set")
-            Else
+            If Not IsColumnNull("ValMargemLiq_Set") Then
                 info.ValMargemLiq_Set = ValMargemLiq_Set
             End If
             ' TirAno_Set and MTirAno_Set are read unguarded even though Tir_Set and MTir_Set above
@@ -109,77 +83,49 @@ Partial Public MustInherit Class _SetViabilidade
             info.MargemLiqCustoTotal_Set = MargemLiqCustoTotal_Set
             info.MargemLiqVGVLiq_Set = MargemLiqVGVLiq_Set
             info.TxFinanciamento_Set = TxFinanciamento_Set
-            If IsColumnNull("TxInadimplencia_Set") Then
-                SetColumnNull("TxInadimplencia_Set")
-            Else
+            If Not IsColumnNull("TxInadimplencia_Set") Then
                 info.TxInadimplencia_Set = TxInadimplencia_Set
             End If
-            If IsColumnNull("NumMesRecup_Set") Then
-                SetColumnNull("NumMesRecup_Set")
-            Else
+            If Not IsColumnNull("NumMesRecup_Set") Then
                 info.NumMesRecup_Set = NumMesRecup_Set
             End If
-            If IsColumnNull("CategRecInad_Set") Then
-                SetColumnNull("CategRecInad_Set")
-            Else
+            If Not IsColumnNull("CategRecInad_Set") Then
                 info.CategRecInad_Set = CategRecInad_Set
             End If
-            If IsColumnNull("CategDespInad_Set") Then
-                SetColumnNull("CategDespInad_Set")
-            Else
+            If Not IsColumnNull("CategDespInad_Set") Then
                 info.CategDespInad_Set = CategDespInad_Set
             End If
-            If IsColumnNull("ModVendaInad_Set") Then
-                SetColumnNull("ModVendaInad_Set")
-            Else
+            If Not IsColumnNull("ModVendaInad_Set") Then
                 info.ModVendaInad_Set = ModVendaInad_Set
             End If
-            If IsColumnNull("CategPermuta_Set") Then
-                SetColumnNull("CategPermuta_Set")
-            Else
+            If Not IsColumnNull("CategPermuta_Set") Then
                 info.CategPermuta_Set = CategPermuta_Set
             End If
             ' BasCalcPermuta_Set is the only permuta field copied without a null check. The other
             ' permuta columns around it are guarded.
             info.BasCalcPermuta_Set = BasCalcPermuta_Set
-            If IsColumnNull("LimitePermuta_Set") Then
-                SetColumnNull("LimitePermuta_Set")
-            Else
+            If Not IsColumnNull("LimitePermuta_Set") Then
                 info.LimitePermuta_Set = LimitePermuta_Set
             End If
-            If IsColumnNull("MesInicioPermuta_Set") Then
-                SetColumnNull("MesInicioPermuta_Set")
-            Else
+            If Not IsColumnNull("MesInicioPermuta_Set") Then
                 info.MesInicioPermuta_Set = MesInicioPermuta_Set
             End If
-            If IsColumnNull("InicioPermPayBack_Set") Then
-                SetColumnNull("InicioPermPayBack_Set")
-            Else
+            If Not IsColumnNull("InicioPermPayBack_Set") Then
                 info.InicioPermPayBack_Set = InicioPermPayBack_Set
             End If
-            If IsColumnNull("NumParcPermuta_Set") Then
-                SetColumnNull("NumParcPermuta_Set")
-            Else
+            If Not IsColumnNull("NumParcPermuta_Set") Then
                 info.NumParcPermuta_Set = NumParcPermuta_Set
             End If
-            If IsColumnNull("BCalcPermInicioPagto_Set") Then
-                SetColumnNull("BCalcPermInicioPagto_Set")
-            Else
+            If Not IsColumnNull("BCalcPermInicioPagto_Set") Then
                 info.BCalcPermInicioPagto_Set = BCalcPermInicioPagto_Set
             End If
-            If IsColumnNull("TaxaAdmPerFisica_Set") Then
-                SetColumnNull("TaxaAdmPerFisica_Set")
-            Else
+            If Not IsColumnNull("TaxaAdmPerFisica_Set") Then
                 info.TaxaAdmPerFisica_Set = TaxaAdmPerFisica_Set
             End If
-            If IsColumnNull("CategPerFisica_Set") Then
-                SetColumnNull("CategPerFisica_Set")
-            Else
+            If Not IsColumnNull("CategPerFisica_Set") Then
                 info.CategPerFisica_Set = CategPerFisica_Set
             End If
-            If IsColumnNull("CategAdmPerFisica_Set") Then
-                SetColumnNull("CategAdmPerFisica_Set")
-            Else
+            If Not IsColumnNull("CategAdmPerFisica_Set") Then
                 info.CategAdmPerFisica_Set = CategAdmPerFisica_Set
             End If
         End If

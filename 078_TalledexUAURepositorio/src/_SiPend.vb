@@ -2477,27 +2477,19 @@ Public MustInherit Class _SiPend
 			objSiPendInfo.Prod_si = Me.Prod_si
 			' The column names are literal strings here and must stay in step with
 			' ColumnNames.
-			If MyBase.IsColumnNull("Porc_si") Then
-				MyBase.SetColumnNull("Porc_si")
-			Else
+			If Not MyBase.IsColumnNull("Porc_si") Then
 				objSiPendInfo.Porc_si = Me.Porc_si
 			End If
 	
-  				If MyBase.IsColumnNull("PorcDesembolso_si") Then
-       			MyBase.SetColumnNull("PorcDesembolso_si")
-		    Else
+  				If Not MyBase.IsColumnNull("PorcDesembolso_si") Then
 		        objSiPendInfo.PorcDesembolso_si = Me.PorcDesembolso_si
 			End If
 
-  				If MyBase.IsColumnNull("CoefPL_si") Then
-       			MyBase.SetColumnNull("CoefPL_si")
-		    Else
+  				If Not MyBase.IsColumnNull("CoefPL_si") Then
 		        objSiPendInfo.CoefPL_si = Me.CoefPL_si
 			End If
 
-  				If MyBase.IsColumnNull("PrecoPL_si") Then
-       			MyBase.SetColumnNull("PrecoPL_si")
-		    Else
+  				If Not MyBase.IsColumnNull("PrecoPL_si") Then
 		        objSiPendInfo.PrecoPL_si = Me.PrecoPL_si
 			End If
 

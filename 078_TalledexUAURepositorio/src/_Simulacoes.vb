@@ -2418,56 +2418,36 @@ Public MustInherit Class _Simulacoes
 		 objSimulacoesInfo.NumCot_sml = Me.NumCot_sml			 
 		' Nullable columns are copied only when not NULL. A NULL column leaves that info field
 		' unassigned.
-		If Me.IsColumnNull("NumCond_Sml") Then
-			Me.SetColumnNull("NumCond_Sml")
-		Else
+		If Not Me.IsColumnNull("NumCond_Sml") Then
 				objSimulacoesInfo.NumCond_Sml = Me.NumCond_Sml
 		End If
-		If Me.IsColumnNull("ValorTot_Sml") Then
-			Me.SetColumnNull("ValorTot_Sml")
-		Else
+		If Not Me.IsColumnNull("ValorTot_Sml") Then
 				objSimulacoesInfo.ValorTot_Sml = Me.ValorTot_Sml
 		End If
-		If Me.IsColumnNull("Data_Sml") Then
-			Me.SetColumnNull("Data_Sml")
-		Else
+		If Not Me.IsColumnNull("Data_Sml") Then
 				objSimulacoesInfo.Data_Sml = Me.Data_Sml
 		End If
-		If Me.IsColumnNull("Usr_Sml") Then
-			Me.SetColumnNull("Usr_Sml")
-		Else
+		If Not Me.IsColumnNull("Usr_Sml") Then
 				objSimulacoesInfo.Usr_Sml = Me.Usr_Sml
 		End If
-		If Me.IsColumnNull("IpiTotal_Sml") Then
-			Me.SetColumnNull("IpiTotal_Sml")
-		Else
+		If Not Me.IsColumnNull("IpiTotal_Sml") Then
 				objSimulacoesInfo.IpiTotal_Sml = Me.IpiTotal_Sml
 		End If
-		If Me.IsColumnNull("Desconto_Sml") Then
-			Me.SetColumnNull("Desconto_Sml")
-		Else
+		If Not Me.IsColumnNull("Desconto_Sml") Then
 				objSimulacoesInfo.Desconto_Sml = Me.Desconto_Sml
 		End If
 		 objSimulacoesInfo.Aprovada_Sml = Me.Aprovada_Sml			 
 		 objSimulacoesInfo.Frete_Sml = Me.Frete_Sml			 
-		If Me.IsColumnNull("Anexos_sml") Then
-			Me.SetColumnNull("Anexos_sml")
-		Else
+		If Not Me.IsColumnNull("Anexos_sml") Then
 				objSimulacoesInfo.Anexos_sml = Me.Anexos_sml
 		End If
-		If Me.IsColumnNull("NumCotG_sml") Then
-			Me.SetColumnNull("NumCotG_sml")
-		Else
+		If Not Me.IsColumnNull("NumCotG_sml") Then
 				objSimulacoesInfo.NumCotG_sml = Me.NumCotG_sml
 		End If
-		If Me.IsColumnNull("Origem_sml") Then
-			Me.SetColumnNull("Origem_sml")
-		Else
+		If Not Me.IsColumnNull("Origem_sml") Then
 				objSimulacoesInfo.Origem_sml = Me.Origem_sml
 		End If
-		If Me.IsColumnNull("NumSmlG_sml") Then
-			Me.SetColumnNull("NumSmlG_sml")
-		Else
+		If Not Me.IsColumnNull("NumSmlG_sml") Then
 				objSimulacoesInfo.NumSmlG_sml = Me.NumSmlG_sml
 		End If
 					

@@ -1116,41 +1116,27 @@ Public MustInherit Class _SimulacoesConf
 			objSimulacoesConfInfo.ObraCot_Smlc = Me.ObraCot_Smlc
 			objSimulacoesConfInfo.Numero_Smlc = Me.Numero_Smlc
 			objSimulacoesConfInfo.Numcot_Smlc = Me.Numcot_Smlc
-			If (Me.IsColumnNull(ColumnNames.ValorTot_Smlc)) Then
-				Me.SetColumnNull(ColumnNames.ValorTot_Smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.ValorTot_Smlc) Then
 				objSimulacoesConfInfo.ValorTot_Smlc = Me.ValorTot_Smlc
 			End If
-			If (Me.IsColumnNull(ColumnNames.Data_Smlc)) Then
-				Me.SetColumnNull(ColumnNames.Data_Smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Data_Smlc) Then
 				objSimulacoesConfInfo.Data_Smlc = Me.Data_Smlc
 			End If
-			If (Me.IsColumnNull(ColumnNames.Usr_Smlc)) Then
-				Me.SetColumnNull(ColumnNames.Usr_Smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Usr_Smlc) Then
 				objSimulacoesConfInfo.Usr_Smlc = Me.Usr_Smlc
 			End If
-			If (Me.IsColumnNull(ColumnNames.IpiTotal_Smlc)) Then
-				Me.SetColumnNull(ColumnNames.IpiTotal_Smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.IpiTotal_Smlc) Then
 				objSimulacoesConfInfo.IpiTotal_Smlc = Me.IpiTotal_Smlc
 			End If
 			objSimulacoesConfInfo.Aprovada_Smlc = Me.Aprovada_Smlc
 			objSimulacoesConfInfo.Frete_Smlc = Me.Frete_Smlc
-			If (Me.IsColumnNull(ColumnNames.DataConf_Smlc)) Then
-				Me.SetColumnNull(ColumnNames.DataConf_Smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataConf_Smlc) Then
 				objSimulacoesConfInfo.DataConf_Smlc = Me.DataConf_Smlc
 			End If
-			If (Me.IsColumnNull(ColumnNames.UsrConf_Smlc)) Then
-				Me.SetColumnNull(ColumnNames.UsrConf_Smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrConf_Smlc) Then
 				objSimulacoesConfInfo.UsrConf_Smlc = Me.UsrConf_Smlc
 			End If
-			If (Me.IsColumnNull(ColumnNames.Anexos_smlc)) Then
-				Me.SetColumnNull(ColumnNames.Anexos_smlc)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Anexos_smlc) Then
 				objSimulacoesConfInfo.Anexos_smlc = Me.Anexos_smlc
 			End If
 			objSimulacoesConfInfo.FechamentoAprovado_Smlc = Me.FechamentoAprovado_Smlc

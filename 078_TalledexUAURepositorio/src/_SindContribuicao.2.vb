@@ -210,15 +210,11 @@ ByVal Tipo_SindCont As Byte)
             objSindContribuicaoInfo.CodProvDesc_SindCont = Me.CodProvDesc_SindCont
             objSindContribuicaoInfo.UrsCad_SindCont = Me.UrsCad_SindCont
             objSindContribuicaoInfo.DataCad_SindCont = Me.DataCad_SindCont
-            If Me.IsColumnNull("UrsAlt_SindCont") Then
-                Me.SetColumnNull("UrsAlt_SindCont")
-            Else
+            If Not Me.IsColumnNull("UrsAlt_SindCont") Then
                 objSindContribuicaoInfo.UrsAlt_SindCont = Me.UrsAlt_SindCont
             End If
 
-            If Me.IsColumnNull("DataAlt_SindCont") Then
-                Me.SetColumnNull("DataAlt_SindCont")
-            Else
+            If Not Me.IsColumnNull("DataAlt_SindCont") Then
                 objSindContribuicaoInfo.DataAlt_SindCont = Me.DataAlt_SindCont
             End If
 

@@ -208,14 +208,10 @@ Partial Public MustInherit Class _SindProvDesc
         If (Not Me.DefaultView.EOF) AndAlso Not Me.DefaultView.BOF Then
 			SindProvDescInfo.CodPes_SindAd= Me.CodPes_SindAd
 			SindProvDescInfo.CodProvDesc_SindAd= Me.CodProvDesc_SindAd
-			If MyBase.IsColumnNull("CodPrDesAcum_SindAd") Then
-				MyBase.SetColumnNull("CodPrDesAcum_SindAd")
-			Else
+			If Not MyBase.IsColumnNull("CodPrDesAcum_SindAd") Then
 				SindProvDescInfo.CodPrDesAcum_SindAd= Me.CodPrDesAcum_SindAd
 			End If
-			If MyBase.IsColumnNull("PorcTempo_SindAd") Then
-				MyBase.SetColumnNull("PorcTempo_SindAd")
-			Else
+			If Not MyBase.IsColumnNull("PorcTempo_SindAd") Then
 				SindProvDescInfo.PorcTempo_SindAd= Me.PorcTempo_SindAd
 			End If
 		End If

@@ -626,33 +626,23 @@ Partial Public MustInherit Class _Sindicato
 
         ' For each nullable column that is null, the matching info field is not assigned and keeps
         ' its default.
-        If Me.IsColumnNull("CodigoSind_Sind") Then
-            Me.SetColumnNull("CodigoSind_Sind")
-        Else
+        If Not Me.IsColumnNull("CodigoSind_Sind") Then
             objSindicatoInfo.CodigoSind_Sind = Me.CodigoSind_Sind
         End If
 
-        If Me.IsColumnNull("NumMeses_Sin") Then
-            Me.SetColumnNull("NumMeses_Sin")
-        Else
+        If Not Me.IsColumnNull("NumMeses_Sin") Then
             objSindicatoInfo.NumMeses_Sin = Me.NumMeses_Sin
         End If
 
-        If Me.IsColumnNull("NumMesesMaior_Sind") Then
-            Me.SetColumnNull("NumMesesMaior_Sind")
-        Else
+        If Not Me.IsColumnNull("NumMesesMaior_Sind") Then
             objSindicatoInfo.NumMesesMaior_Sind = Me.NumMesesMaior_Sind
         End If
 
-        If Me.IsColumnNull("PorcValeTrans_Sind") Then
-            Me.SetColumnNull("PorcValeTrans_Sind")
-        Else
+        If Not Me.IsColumnNull("PorcValeTrans_Sind") Then
             objSindicatoInfo.PorcValeTrans_Sind = Me.PorcValeTrans_Sind
         End If
 
-        If Me.IsColumnNull("MaiorRemun_Sind") Then
-            Me.SetColumnNull("MaiorRemun_Sind")
-        Else
+        If Not Me.IsColumnNull("MaiorRemun_Sind") Then
             objSindicatoInfo.MaiorRemun_Sind = Me.MaiorRemun_Sind
         End If
 
@@ -660,21 +650,15 @@ Partial Public MustInherit Class _Sindicato
 
         objSindicatoInfo.DataCad_Sind = Me.DataCad_Sind
 
-        If Me.IsColumnNull("Anexos_Sind") Then
-            Me.SetColumnNull("Anexos_Sind")
-        Else
+        If Not Me.IsColumnNull("Anexos_Sind") Then
             objSindicatoInfo.Anexos_Sind = Me.Anexos_Sind
         End If
 
-        If Me.IsColumnNull("PorcAssist_Sind") Then
-            Me.SetColumnNull("PorcAssist_Sind")
-        Else
+        If Not Me.IsColumnNull("PorcAssist_Sind") Then
             objSindicatoInfo.PorcAssist_Sind = Me.PorcAssist_Sind
         End If
 
-        If Me.IsColumnNull("TodosMesesFer_Sind") Then
-            Me.SetColumnNull("TodosMesesFer_Sind")
-        Else
+        If Not Me.IsColumnNull("TodosMesesFer_Sind") Then
             objSindicatoInfo.TodosMesesFer_Sind = Me.TodosMesesFer_Sind
         End If
 
@@ -686,9 +670,7 @@ Partial Public MustInherit Class _Sindicato
 
         objSindicatoInfo.PorcFatorDSR_Sind = Me.PorcFatorDSR_Sind
 
-        If Me.IsColumnNull("DataDissidio_Sind") Then
-            Me.SetColumnNull("DataDissidio_Sind")
-        Else
+        If Not Me.IsColumnNull("DataDissidio_Sind") Then
             objSindicatoInfo.DataDissidio_Sind = Me.DataDissidio_Sind
         End If
 
@@ -696,15 +678,11 @@ Partial Public MustInherit Class _Sindicato
 
         objSindicatoInfo.AssidHoraExt_Sind = Me.AssidHoraExt_Sind
 
-        If Me.IsColumnNull("PericulHoraExt_Sind") Then
-            Me.SetColumnNull("PericulHoraExt_Sind")
-        Else
+        If Not Me.IsColumnNull("PericulHoraExt_Sind") Then
             objSindicatoInfo.PericulHoraExt_Sind = Me.PericulHoraExt_Sind
         End If
 
-        If Me.IsColumnNull("InsalubHoraExt_Sind") Then
-            Me.SetColumnNull("InsalubHoraExt_Sind")
-        Else
+        If Not Me.IsColumnNull("InsalubHoraExt_Sind") Then
             objSindicatoInfo.InsalubHoraExt_Sind = Me.InsalubHoraExt_Sind
         End If
 
@@ -720,9 +698,7 @@ Partial Public MustInherit Class _Sindicato
 
         objSindicatoInfo.UsrAlt_Sind = Me.UsrAlt_Sind
 
-        If Me.IsColumnNull("DataAlt_Sind") Then
-            Me.SetColumnNull("DataAlt_Sind")
-        Else
+        If Not Me.IsColumnNull("DataAlt_Sind") Then
             objSindicatoInfo.DataAlt_Sind = Me.DataAlt_Sind
         End If
 
@@ -738,9 +714,7 @@ Partial Public MustInherit Class _Sindicato
 
         objSindicatoInfo.FolhaLicenca_Sind = Me.FolhaLicenca_Sind
 
-        If Me.IsColumnNull("ParametroQtde_Sind") Then
-            Me.SetColumnNull("ParametroQtde_Sind")
-        Else
+        If Not Me.IsColumnNull("ParametroQtde_Sind") Then
             objSindicatoInfo.ParametroQtde_Sind = Me.ParametroQtde_Sind
         End If
 
@@ -748,15 +722,11 @@ Partial Public MustInherit Class _Sindicato
 
         objSindicatoInfo.MediaHoraExtraQtde_Sind = Me.MediaHoraExtraQtde_Sind
 
-        If Me.IsColumnNull("MediasAvisoPrevioSeparado_Sind") Then
-            Me.SetColumnNull("MediasAvisoPrevioSeparado_Sind")
-        Else
+        If Not Me.IsColumnNull("MediasAvisoPrevioSeparado_Sind") Then
             objSindicatoInfo.MediasAvisoPrevioSeparado_Sind = Me.MediasAvisoPrevioSeparado_Sind
         End If
 
-        If Me.IsColumnNull("QtdeMesesAvisoPrevio_Sind") Then
-            Me.SetColumnNull("QtdeMesesAvisoPrevio_Sind")
-        Else
+        If Not Me.IsColumnNull("QtdeMesesAvisoPrevio_Sind") Then
             objSindicatoInfo.QtdeMesesAvisoPrevio_Sind = Me.QtdeMesesAvisoPrevio_Sind
         End If
 

@@ -661,9 +661,7 @@ Public MustInherit Class _SituacaoFunc
 
 		objSituacaoFuncInfo.Codigo_SitF = Me.Codigo_SitF			
 		' When the column is null, Descricao_SitF is left unset on the returned object.
-		If Me.IsColumnNull(ColumnNames.Descricao_SitF) Then
-			Me.SetColumnNull(ColumnNames.Descricao_SitF)	
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Descricao_SitF) Then
 			objSituacaoFuncInfo.Descricao_SitF = Me.Descricao_SitF			
 		End If
 

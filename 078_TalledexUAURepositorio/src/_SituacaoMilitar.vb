@@ -821,9 +821,7 @@ Public MustInherit Class _SituacaoMilitar
             objSituacaoMilitarInfo.Codigo_SitM = Me.Codigo_SitM
 
             ' When the column is null, the returned info's description is left unset.
-            If (Me.IsColumnNull("Descricao_SitM")) Then
-                Me.SetColumnNull("Descricao_SitM")
-            Else
+            If Not Me.IsColumnNull("Descricao_SitM") Then
                 objSituacaoMilitarInfo.Descricao_SitM = Me.Descricao_SitM
             End If
         End If

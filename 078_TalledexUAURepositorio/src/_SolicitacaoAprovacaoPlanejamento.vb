@@ -2762,61 +2762,39 @@ Public MustInherit Class _SolicitacaoAprovacaoPlanejamento
 			objSolicitacaoAprovacaoPlanejamentoInfo.Origem_sap = Origem_sap
 			objSolicitacaoAprovacaoPlanejamentoInfo.StatusAprovacao_sap = StatusAprovacao_sap
 			objSolicitacaoAprovacaoPlanejamentoInfo.ValorImpactoCustoObra_sap = ValorImpactoCustoObra_sap
-			If IsColumnNull("Observacao_sap") Then
-				SetColumnNull("Observacao_sap")
-			Else
+			If Not IsColumnNull("Observacao_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.Observacao_sap = Observacao_sap
 			End If
 			objSolicitacaoAprovacaoPlanejamentoInfo.UsrCad_sap = UsrCad_sap
 			objSolicitacaoAprovacaoPlanejamentoInfo.DataCad_sap = DataCad_sap
-			If IsColumnNull("UsrAprov_sap") Then
-				SetColumnNull("UsrAprov_sap")
-			Else
+			If Not IsColumnNull("UsrAprov_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.UsrAprov_sap = UsrAprov_sap
 			End If
-			If IsColumnNull("DataAprovacao_sap") Then
-				SetColumnNull("DataAprovacao_sap")
-			Else
+			If Not IsColumnNull("DataAprovacao_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.DataAprovacao_sap = DataAprovacao_sap
 			End If
-			If IsColumnNull("NumCot_sap") Then
-				SetColumnNull("NumCot_sap")
-			Else
+			If Not IsColumnNull("NumCot_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.NumCot_sap = NumCot_sap
 			End If
-			If IsColumnNull("NumSimu_sap") Then
-				SetColumnNull("NumSimu_sap")
-			Else
+			If Not IsColumnNull("NumSimu_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.NumSimu_sap = NumSimu_sap
 			End If
-			If IsColumnNull("CodForn_sap") Then
-				SetColumnNull("CodForn_sap")
-			Else
+			If Not IsColumnNull("CodForn_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.CodForn_sap = CodForn_sap
 			End If
-			If IsColumnNull("Anexo_sap") Then
-				SetColumnNull("Anexo_sap")
-			Else
+			If Not IsColumnNull("Anexo_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.Anexo_sap = Anexo_sap
 			End If
-			If IsColumnNull("Justificativa_sap") Then
-				SetColumnNull("Justificativa_sap")
-			Else
+			If Not IsColumnNull("Justificativa_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.Justificativa_sap = Justificativa_sap
 			End If
-			If IsColumnNull("NumContrato_sap") Then
-				SetColumnNull("NumContrato_sap")
-			Else
+			If Not IsColumnNull("NumContrato_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.NumContrato_sap = NumContrato_sap
 			End If
-			If IsColumnNull("NumProc_sap") Then
-				SetColumnNull("NumProc_sap")
-			Else
+			If Not IsColumnNull("NumProc_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.NumProc_sap = NumProc_sap
 			End If
-			If IsColumnNull("NumParc_sap") Then
-				SetColumnNull("NumParc_sap")
-			Else
+			If Not IsColumnNull("NumParc_sap") Then
 				objSolicitacaoAprovacaoPlanejamentoInfo.NumParc_sap = NumParc_sap
 			End If
 		End If

@@ -3671,119 +3671,73 @@ End Class
             objSolicitarTreinamentoInfo.Num_SolTre = Me.Num_SolTre
             ' A null column is not copied, so the info keeps its own default for that column, and
             ' its null flag is whatever a new info object starts with.
-            If MyBase.IsColumnNull(ColumnNames.Solicitante_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Solicitante_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Solicitante_SolTre) Then
                 objSolicitarTreinamentoInfo.Solicitante_SolTre = Me.Solicitante_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.NumTipTre_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.NumTipTre_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.NumTipTre_SolTre) Then
                 objSolicitarTreinamentoInfo.NumTipTre_SolTre = Me.NumTipTre_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Local_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Local_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Local_SolTre) Then
                 objSolicitarTreinamentoInfo.Local_SolTre = Me.Local_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.DtInicio_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.DtInicio_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtInicio_SolTre) Then
                 objSolicitarTreinamentoInfo.DtInicio_SolTre = Me.DtInicio_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.DtFim_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.DtFim_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtFim_SolTre) Then
                 objSolicitarTreinamentoInfo.DtFim_SolTre = Me.DtFim_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.CargaHor_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.CargaHor_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CargaHor_SolTre) Then
                 objSolicitarTreinamentoInfo.CargaHor_SolTre = Me.CargaHor_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Assunto_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Assunto_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Assunto_SolTre) Then
                 objSolicitarTreinamentoInfo.Assunto_SolTre = Me.Assunto_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Justificativa_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Justificativa_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Justificativa_SolTre) Then
                 objSolicitarTreinamentoInfo.Justificativa_SolTre = Me.Justificativa_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.UsrCad_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.UsrCad_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrCad_SolTre) Then
                 objSolicitarTreinamentoInfo.UsrCad_SolTre = Me.UsrCad_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.DtCad_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.DtCad_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtCad_SolTre) Then
                 objSolicitarTreinamentoInfo.DtCad_SolTre = Me.DtCad_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.UsrAlt_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.UsrAlt_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_SolTre) Then
                 objSolicitarTreinamentoInfo.UsrAlt_SolTre = Me.UsrAlt_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.DtAlt_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.DtAlt_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtAlt_SolTre) Then
                 objSolicitarTreinamentoInfo.DtAlt_SolTre = Me.DtAlt_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Eficacia_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Eficacia_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Eficacia_SolTre) Then
                 objSolicitarTreinamentoInfo.Eficacia_SolTre = Me.Eficacia_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Status_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Status_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Status_SolTre) Then
                 objSolicitarTreinamentoInfo.Status_SolTre = Me.Status_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Aprovacao_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Aprovacao_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Aprovacao_SolTre) Then
                 objSolicitarTreinamentoInfo.Aprovacao_SolTre = Me.Aprovacao_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.RespAprovar_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.RespAprovar_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.RespAprovar_SolTre) Then
                 objSolicitarTreinamentoInfo.RespAprovar_SolTre = Me.RespAprovar_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.DtAprovar_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.DtAprovar_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtAprovar_SolTre) Then
                 objSolicitarTreinamentoInfo.DtAprovar_SolTre = Me.DtAprovar_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.ProcedeAprovar_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.ProcedeAprovar_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ProcedeAprovar_SolTre) Then
                 objSolicitarTreinamentoInfo.ProcedeAprovar_SolTre = Me.ProcedeAprovar_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.ObsAprovar_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.ObsAprovar_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.ObsAprovar_SolTre) Then
                 objSolicitarTreinamentoInfo.ObsAprovar_SolTre = Me.ObsAprovar_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.UsrRespAprovar_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.UsrRespAprovar_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrRespAprovar_SolTre) Then
                 objSolicitarTreinamentoInfo.UsrRespAprovar_SolTre = Me.UsrRespAprovar_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.CodSol_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.CodSol_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CodSol_SolTre) Then
                 objSolicitarTreinamentoInfo.CodSol_SolTre = Me.CodSol_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Anexos_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_SolTre) Then
                 objSolicitarTreinamentoInfo.Anexos_SolTre = Me.Anexos_SolTre
             End If
-            If MyBase.IsColumnNull(ColumnNames.Obra_SolTre) = True Then
-                MyBase.SetColumnNull(ColumnNames.Obra_SolTre)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Obra_SolTre) Then
                 objSolicitarTreinamentoInfo.Obra_SolTre = Me.Obra_SolTre
             End If
         End If

@@ -1235,25 +1235,17 @@ Public MustInherit Class _StatusCobranca
 		End If
 		info.Codigo_stc = Me.Codigo_stc
 		' For a null column the matching info field is not assigned and keeps its default.
-		If Me.IsColumnNull(ColumnNames.Desc_stc) Then 
-			MyBase.SetColumnNull(ColumnNames.Desc_stc)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Desc_stc) Then
 			info.Desc_stc = Me.Desc_stc
 		End If
-		If Me.IsColumnNull(ColumnNames.Anexos_stc) Then 
-			MyBase.SetColumnNull(ColumnNames.Anexos_stc)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.Anexos_stc) Then
 			info.Anexos_stc = Me.Anexos_stc
 		End If
 		info.Status_stc = Me.Status_stc
-		If Me.IsColumnNull(ColumnNames.DataCad_stc) Then 
-			MyBase.SetColumnNull(ColumnNames.DataCad_stc)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.DataCad_stc) Then
 			info.DataCad_stc = Me.DataCad_stc
 		End If
-		If Me.IsColumnNull(ColumnNames.UsrCad_stc) Then 
-			MyBase.SetColumnNull(ColumnNames.UsrCad_stc)
-		Else
+		If Not Me.IsColumnNull(ColumnNames.UsrCad_stc) Then
 			info.UsrCad_stc = Me.UsrCad_stc
 		End If
 

@@ -700,15 +700,11 @@ Public MustInherit Class _StatusEscritura
 
             ' A null column is left unset on the returned object, so the caller can still test
             ' it for null.
-            If IsColumnNull("Desc_ste") Then
-                SetColumnNull("Desc_ste")
-            Else
+            If Not IsColumnNull("Desc_ste") Then
                 objStatusEscrituraInfo.Desc_ste = Me.Desc_ste
             End If
 
-            If IsColumnNull("Anexos_ste") Then
-                SetColumnNull("Anexos_ste")
-            Else
+            If Not IsColumnNull("Anexos_ste") Then
                 objStatusEscrituraInfo.Anexos_ste = Me.Anexos_ste
             End If
 
@@ -716,15 +712,11 @@ Public MustInherit Class _StatusEscritura
             ' check.
             objStatusEscrituraInfo.Status_ste = Me.Status_ste
 
-            If IsColumnNull("DataCad_ste") Then
-                SetColumnNull("DataCad_ste")
-            Else
+            If Not IsColumnNull("DataCad_ste") Then
                 objStatusEscrituraInfo.DataCad_ste = Me.DataCad_ste
             End If
 
-            If IsColumnNull("UsrCad_ste") Then
-                SetColumnNull("UsrCad_ste")
-            Else
+            If Not IsColumnNull("UsrCad_ste") Then
                 objStatusEscrituraInfo.UsrCad_ste = Me.UsrCad_ste
             End If
 

@@ -779,17 +779,13 @@ Private arm As TabAjusteApuracaoICMSColumnNames
             objTabAjusteApuracaoICMSInfo.Descricao_taai = Descricao_taai
             objTabAjusteApuracaoICMSInfo.TipoAjuste_taai = TipoAjuste_taai
             ' A null column is not copied, so the matching Info field keeps its default.
-            If Me.IsColumnNull(ColumnNames.DispositivoLegal_taai) Then
-                Me.SetColumnNull(ColumnNames.DispositivoLegal_taai)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DispositivoLegal_taai) Then
                 objTabAjusteApuracaoICMSInfo.DispositivoLegal_taai = DispositivoLegal_taai
             End If
             objTabAjusteApuracaoICMSInfo.DataInicio_taai = DataInicio_taai
             ' Same as DispositivoLegal_taai: a null end date leaves the Info's field at its
             ' default.
-            If Me.IsColumnNull(ColumnNames.DataFim_taai) Then
-                Me.SetColumnNull(ColumnNames.DataFim_taai)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataFim_taai) Then
                 objTabAjusteApuracaoICMSInfo.DataFim_taai = DataFim_taai
             End If
             objTabAjusteApuracaoICMSInfo.UsrCad_taai = UsrCad_taai

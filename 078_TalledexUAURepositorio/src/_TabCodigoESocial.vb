@@ -1010,9 +1010,7 @@ Public MustInherit Class _TabCodigoESocial
             info.UsrAlt_tces = Me.UsrAlt_tces
             ' When Observacao_tces is null, it is left unset in the returned info instead of being
             ' read through the typed property.
-            If MyBase.IsColumnNull("Observacao_tces") Then
-                MyBase.SetColumnNull("Observacao_tces")
-            Else
+            If Not MyBase.IsColumnNull("Observacao_tces") Then
                 info.Observacao_tces = Me.Observacao_tces
             End If
             info.AtInat_tces = Me.AtInat_tces

@@ -193,9 +193,7 @@ Partial Public MustInherit Class _TabNCMBeneficio
 
             ' When the end date is NULL, the info object's DataFim_ncmb is left at its
             ' default.
-            If Me.IsColumnNull("DataFim_ncmb")
-                Me.SetColumnNull("DataFim_ncmb")
-            Else
+            If Not Me.IsColumnNull("DataFim_ncmb") Then
                 objTabNCMBeneficioInfo.DataFim_ncmb = Me.DataFim_ncmb
             End If
         End If

@@ -937,24 +937,16 @@ Public MustInherit Class _TabelasESocial
             data.AtInat_tes = Me.AtInat_tes
             data.DataAlt_tes = Me.DataAlt_tes
             data.UsrAlt_tes = Me.UsrAlt_tes
-            If Me.IsColumnNull("CodAgenteQuimico_tes") Then
-            	Me.SetColumnNull("CodAgenteQuimico_tes")
-            Else
+            If Not Me.IsColumnNull("CodAgenteQuimico_tes") Then
             	data.CodAgenteQuimico_tes = Me.CodAgenteQuimico_tes
             End If
-            If Me.IsColumnNull("TipoAgenteQuimico_tes") Then
-            	Me.SetColumnNull("TipoAgenteQuimico_tes")
-            Else
+            If Not Me.IsColumnNull("TipoAgenteQuimico_tes") Then
             	data.TipoAgenteQuimico_tes = Me.TipoAgenteQuimico_tes
             End If
-            If Me.IsColumnNull("MaterialBiologico_tes") Then
-            	Me.SetColumnNull("MaterialBiologico_tes")
-            Else
+            If Not Me.IsColumnNull("MaterialBiologico_tes") Then
             	data.MaterialBiologico_tes = Me.MaterialBiologico_tes
             End If
-            If Me.IsColumnNull("Observacao_tes") Then
-            	Me.SetColumnNull("Observacao_tes")
-            Else
+            If Not Me.IsColumnNull("Observacao_tes") Then
             	data.Observacao_tes = Me.Observacao_tes
             End If
         End If

@@ -1126,27 +1126,19 @@ Public MustInherit Class _TarefaServico
 
 			' For a null nullable column the matching field in the returned info is not assigned.
 			' Callers must check for null through the info object rather than read a value.
-			If (Me.IsColumnNull("Serv_TarSer")) Then
-				Me.SetColumnNull("Serv_TarSer")
-			Else
+			If Not Me.IsColumnNull("Serv_TarSer") Then
 				objTarefaServicoInfo.Serv_TarSer = Me.Serv_TarSer
 			End If
 
-			If (Me.IsColumnNull("Item_TarSer")) Then
-				Me.SetColumnNull("Item_TarSer")
-			Else
+			If Not Me.IsColumnNull("Item_TarSer") Then
 				objTarefaServicoInfo.Item_TarSer = Me.Item_TarSer
 			End If
 
-			If (Me.IsColumnNull("Produto_TarSer")) Then
-				Me.SetColumnNull("Produto_TarSer")
-			Else
+			If Not Me.IsColumnNull("Produto_TarSer") Then
 				objTarefaServicoInfo.Produto_TarSer = Me.Produto_TarSer
 			End If
 
-			If (Me.IsColumnNull("Contrato_TarSer")) Then
-				Me.SetColumnNull("Contrato_TarSer")
-			Else
+			If Not Me.IsColumnNull("Contrato_TarSer") Then
 				objTarefaServicoInfo.Contrato_TarSer = Me.Contrato_TarSer
 			End If
 
@@ -1155,21 +1147,15 @@ Public MustInherit Class _TarefaServico
 			objTarefaServicoInfo.ValTotal_TarSer = Me.ValTotal_TarSer
 			objTarefaServicoInfo.Usrcad_TarSer = Me.Usrcad_TarSer
 			objTarefaServicoInfo.UsrAlt_TarSer = Me.UsrAlt_TarSer
-			If (Me.IsColumnNull("DataAlt_TarSer")) Then
-				Me.SetColumnNull("DataAlt_TarSer")
-			Else
+			If Not Me.IsColumnNull("DataAlt_TarSer") Then
 				objTarefaServicoInfo.DataAlt_TarSer = Me.DataAlt_TarSer
 			End If
 
-			If (Me.IsColumnNull("Anexos_TarSer")) Then
-				Me.SetColumnNull("Anexos_TarSer")
-			Else
+			If Not Me.IsColumnNull("Anexos_TarSer") Then
 				objTarefaServicoInfo.Anexos_TarSer = Me.Anexos_TarSer
 			End If
 
-			If (Me.IsColumnNull("CodPesSind_TarSer")) Then
-				Me.SetColumnNull("CodPesSind_TarSer")
-			Else
+			If Not Me.IsColumnNull("CodPesSind_TarSer") Then
 				objTarefaServicoInfo.CodPesSind_TarSer = Me.CodPesSind_TarSer
 			End If
 

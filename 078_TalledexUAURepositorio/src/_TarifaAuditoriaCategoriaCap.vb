@@ -2514,22 +2514,15 @@ Public MustInherit Class _TarifaAuditoriaCategoriaCap
 				' no current row. In that case the info returns with its default values.
 				If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			
-				' A null column leaves the info field at its default. For such a column,
-				' SetColumnNull is applied to the entity's own row.
+				' A null column leaves the info field at its default.
 				If Not Me.IsColumnNull("HistlancExtrato_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.HistlancExtrato_tac = Me.HistlancExtrato_tac
-				Else
-				Me.SetColumnNull("HistlancExtrato_tac")
 				End If
 				If Not Me.IsColumnNull("CodigoCateg_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.CodigoCateg_tac = Me.CodigoCateg_tac
-				Else
-				Me.SetColumnNull("CodigoCateg_tac")
 				End If
 				If Not Me.IsColumnNull("CAP_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.CAP_tac = Me.CAP_tac
-				Else
-				Me.SetColumnNull("CAP_tac")
 				End If
 				' These columns are read without a null check, so their typed getters run even
 				' when the stored value is null.
@@ -2538,25 +2531,17 @@ Public MustInherit Class _TarifaAuditoriaCategoriaCap
 				objTarifaAuditoriaCategoriaCapInfo.NumCatLancExt_tac = Me.NumCatLancExt_tac
 				If Not Me.IsColumnNull("GeraControleFin_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.GeraControleFin_tac = Me.GeraControleFin_tac
-				Else
-				Me.SetColumnNull("GeraControleFin_tac")
 				End If
 				objTarifaAuditoriaCategoriaCapInfo.TipoControleFinanceiro_tac = Me.TipoControleFinanceiro_tac
 				If Not Me.IsColumnNull("CategMovFin_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.CategMovFin_tac = Me.CategMovFin_tac
-				Else
-				Me.SetColumnNull("CategMovFin_tac")
 				End If
 				If Not Me.IsColumnNull("HistLanc_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.HistLanc_tac = Me.HistLanc_tac
-				Else
-				Me.SetColumnNull("HistLanc_tac")
 				End If
 				objTarifaAuditoriaCategoriaCapInfo.Num_tac = Me.Num_tac
 				If Not Me.IsColumnNull("Banco_tac") Then
 				objTarifaAuditoriaCategoriaCapInfo.Banco_tac = Me.Banco_tac
-				Else
-				Me.SetColumnNull("Banco_tac")
 				End If
 				objTarifaAuditoriaCategoriaCapInfo.UtilizaMesLancNoMesPL_tac = Me.UtilizaMesLancNoMesPL_tac
 				objTarifaAuditoriaCategoriaCapInfo.ConsideraParteDescricao_tac = Me.ConsideraParteDescricao_tac

@@ -227,9 +227,7 @@ Partial Public Class _TaxaAdquirentes
             objTaxaAdquirentesInfo.NumModalidade_tad = Me.NumModalidade_tad
             objTaxaAdquirentesInfo.NumAdq_tad = Me.NumAdq_tad
             ' When NumParcelas_tad is NULL, the info's value is left unassigned.
-            If Me.IsColumnNull("NumParcelas_tad") Then
-                Me.SetColumnNull("NumParcelas_tad")
-            Else
+            If Not Me.IsColumnNull("NumParcelas_tad") Then
                 objTaxaAdquirentesInfo.NumParcelas_tad = Me.NumParcelas_tad
             End If
             objTaxaAdquirentesInfo.Taxa_tad = Me.Taxa_tad

@@ -1595,9 +1595,7 @@ Public MustInherit Class _TerminaisPgto
 				ResultInfo.UsrCad_ter = Me.UsrCad_ter
 				' When EmpLocacaoFisica_ter is null, the info object's value is not set and keeps
 				' its default.
-				If MyBase.IsColumnNull(ColumnNames.EmpLocacaoFisica_ter) Then
-					MyBase.SetColumnNull(ColumnNames.EmpLocacaoFisica_ter)				
-				Else
+				If Not MyBase.IsColumnNull(ColumnNames.EmpLocacaoFisica_ter) Then
 				ResultInfo.EmpLocacaoFisica_ter = Me.EmpLocacaoFisica_ter
 				End If
 		End If

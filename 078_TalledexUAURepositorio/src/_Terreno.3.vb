@@ -336,165 +336,103 @@ Partial Public MustInherit Class _Terreno
             objTerrenoInfo.Descricao_Terr = Me.Descricao_Terr
             ' For a null column nothing is copied into objTerrenoInfo, so that field keeps the
             ' value it had when the TerrenoInfo was created.
-            If (Me.IsColumnNull("NumBrr_Terr")) Then
-                SetColumnNull("NumBrr_Terr")
-            Else
+            If Not Me.IsColumnNull("NumBrr_Terr") Then
                 objTerrenoInfo.NumBrr_Terr = Me.NumBrr_Terr
             End If
-            If (Me.IsColumnNull("NumLogr_Terr")) Then
-                SetColumnNull("NumLogr_Terr")
-            Else
+            If Not Me.IsColumnNull("NumLogr_Terr") Then
                 objTerrenoInfo.NumLogr_Terr = Me.NumLogr_Terr
             End If
-            If (Me.IsColumnNull("NumEnd_Terr")) Then
-                SetColumnNull("NumEnd_Terr")
-            Else
+            If Not Me.IsColumnNull("NumEnd_Terr") Then
                 objTerrenoInfo.NumEnd_Terr = Me.NumEnd_Terr
             End If
-            If (Me.IsColumnNull("ReferEnd_Terr")) Then
-                SetColumnNull("ReferEnd_Terr")
-            Else
+            If Not Me.IsColumnNull("ReferEnd_Terr") Then
                 objTerrenoInfo.ReferEnd_Terr = Me.ReferEnd_Terr
             End If
-            If (Me.IsColumnNull("Zona_Terr")) Then
-                SetColumnNull("Zona_Terr")
-            Else
+            If Not Me.IsColumnNull("Zona_Terr") Then
                 objTerrenoInfo.Zona_Terr = Me.Zona_Terr
             End If
-            If (Me.IsColumnNull("CoefZona_Terr")) Then
-                SetColumnNull("CoefZona_Terr")
-            Else
+            If Not Me.IsColumnNull("CoefZona_Terr") Then
                 objTerrenoInfo.CoefZona_Terr = Me.CoefZona_Terr
             End If
             objTerrenoInfo.Area_Terr = Me.Area_Terr
-            If (Me.IsColumnNull("Anexos_Terr")) Then
-                SetColumnNull("Anexos_Terr")
-            Else
+            If Not Me.IsColumnNull("Anexos_Terr") Then
                 objTerrenoInfo.Anexos_Terr = Me.Anexos_Terr
             End If
             objTerrenoInfo.UsrCad_Terr = Me.UsrCad_Terr
             objTerrenoInfo.DataCad_Terr = Me.DataCad_Terr
-            If (Me.IsColumnNull("UsrAlt_Terr")) Then
-                SetColumnNull("UsrAlt_Terr")
-            Else
+            If Not Me.IsColumnNull("UsrAlt_Terr") Then
                 objTerrenoInfo.UsrAlt_Terr = Me.UsrAlt_Terr
             End If
-            If (Me.IsColumnNull("DataAlt_Terr")) Then
-                SetColumnNull("DataAlt_Terr")
-            Else
+            If Not Me.IsColumnNull("DataAlt_Terr") Then
                 objTerrenoInfo.DataAlt_Terr = Me.DataAlt_Terr
             End If
-            If (Me.IsColumnNull("Observacao_Terr")) Then
-                SetColumnNull("Observacao_Terr")
-            Else
+            If Not Me.IsColumnNull("Observacao_Terr") Then
                 objTerrenoInfo.Observacao_Terr = Me.Observacao_Terr
             End If
-            If (Me.IsColumnNull("AreaUtil_Terr")) Then
-                SetColumnNull("AreaUtil_Terr")
-            Else
+            If Not Me.IsColumnNull("AreaUtil_Terr") Then
                 objTerrenoInfo.AreaUtil_Terr = Me.AreaUtil_Terr
             End If
-            If (Me.IsColumnNull("CodCateg_Terr")) Then
-                SetColumnNull("CodCateg_Terr")
-            Else
+            If Not Me.IsColumnNull("CodCateg_Terr") Then
                 objTerrenoInfo.CodCateg_Terr = Me.CodCateg_Terr
             End If
-            If (Me.IsColumnNull("UnidArea_Terr")) Then
-                SetColumnNull("UnidArea_Terr")
-            Else
+            If Not Me.IsColumnNull("UnidArea_Terr") Then
                 objTerrenoInfo.UnidArea_Terr = Me.UnidArea_Terr
             End If
-            If (Me.IsColumnNull("UnidLote_Terr")) Then
-                SetColumnNull("UnidLote_Terr")
-            Else
+            If Not Me.IsColumnNull("UnidLote_Terr") Then
                 objTerrenoInfo.UnidLote_Terr = Me.UnidLote_Terr
             End If
-            If (Me.IsColumnNull("AreaAPP_Terr")) Then
-                SetColumnNull("AreaAPP_Terr")
-            Else
+            If Not Me.IsColumnNull("AreaAPP_Terr") Then
                 objTerrenoInfo.AreaAPP_Terr = Me.AreaAPP_Terr
             End If
-            If (Me.IsColumnNull("AreaSaldo_Terr")) Then
-                SetColumnNull("AreaSaldo_Terr")
-            Else
+            If Not Me.IsColumnNull("AreaSaldo_Terr") Then
                 objTerrenoInfo.AreaSaldo_Terr = Me.AreaSaldo_Terr
             End If
-            If (Me.IsColumnNull("AreaLote_Terr")) Then
-                SetColumnNull("AreaLote_Terr")
-            Else
+            If Not Me.IsColumnNull("AreaLote_Terr") Then
                 objTerrenoInfo.AreaLote_Terr = Me.AreaLote_Terr
             End If
-            If (Me.IsColumnNull("ValorLote_Terr")) Then
-                SetColumnNull("ValorLote_Terr")
-            Else
+            If Not Me.IsColumnNull("ValorLote_Terr") Then
                 objTerrenoInfo.ValorLote_Terr = Me.ValorLote_Terr
             End If
-            If (Me.IsColumnNull("InfraEstrutura_Terr")) Then
-                SetColumnNull("InfraEstrutura_Terr")
-            Else
+            If Not Me.IsColumnNull("InfraEstrutura_Terr") Then
                 objTerrenoInfo.InfraEstrutura_Terr = Me.InfraEstrutura_Terr
             End If
-            If (Me.IsColumnNull("QtdeHabitante_Terr")) Then
-                SetColumnNull("QtdeHabitante_Terr")
-            Else
+            If Not Me.IsColumnNull("QtdeHabitante_Terr") Then
                 objTerrenoInfo.QtdeHabitante_Terr = Me.QtdeHabitante_Terr
             End If
-            If (Me.IsColumnNull("RendaPerCapta_Terr")) Then
-                SetColumnNull("RendaPerCapta_Terr")
-            Else
+            If Not Me.IsColumnNull("RendaPerCapta_Terr") Then
                 objTerrenoInfo.RendaPerCapta_Terr = Me.RendaPerCapta_Terr
             End If
             objTerrenoInfo.TipoArea_Terr = Me.TipoArea_Terr
             objTerrenoInfo.OrigemCad_Terr = Me.OrigemCad_Terr
-            If (Me.IsColumnNull("ValorVGV_Terr")) Then
-                SetColumnNull("ValorVGV_Terr")
-            Else
+            If Not Me.IsColumnNull("ValorVGV_Terr") Then
                 objTerrenoInfo.ValorVGV_Terr = Me.ValorVGV_Terr
             End If
-            If (Me.IsColumnNull("CodPesCorretor_Terr")) Then
-                SetColumnNull("CodPesCorretor_Terr")
-            Else
+            If Not Me.IsColumnNull("CodPesCorretor_Terr") Then
                 objTerrenoInfo.CodPesCorretor_Terr = Me.CodPesCorretor_Terr
             End If
-            If (Me.IsColumnNull("QtdeLote_Terr")) Then
-                SetColumnNull("QtdeLote_Terr")
-            Else
+            If Not Me.IsColumnNull("QtdeLote_Terr") Then
                 objTerrenoInfo.QtdeLote_Terr = Me.QtdeLote_Terr
             End If
             objTerrenoInfo.StatusArea_Terr = Me.StatusArea_Terr
-            If (Me.IsColumnNull("Numvtwf_Terr")) Then
-                SetColumnNull("Numvtwf_Terr")
-            Else
+            If Not Me.IsColumnNull("Numvtwf_Terr") Then
                 objTerrenoInfo.Numvtwf_Terr = Me.Numvtwf_Terr
             End If
-            If (Me.IsColumnNull("CodOrigem_Terr")) Then
-                SetColumnNull("CodOrigem_Terr")
-            Else
+            If Not Me.IsColumnNull("CodOrigem_Terr") Then
                 objTerrenoInfo.CodOrigem_Terr = Me.CodOrigem_Terr
             End If
-            If (Me.IsColumnNull("Ender_Terr")) Then
-                SetColumnNull("Ender_Terr")
-            Else
+            If Not Me.IsColumnNull("Ender_Terr") Then
                 objTerrenoInfo.Ender_Terr = Me.Ender_Terr
             End If
-            If (Me.IsColumnNull("Setor_Terr")) Then
-                SetColumnNull("Setor_Terr")
-            Else
+            If Not Me.IsColumnNull("Setor_Terr") Then
                 objTerrenoInfo.Setor_Terr = Me.Setor_Terr
             End If
-            If (Me.IsColumnNull("Cidade_Terr")) Then
-                SetColumnNull("Cidade_Terr")
-            Else
+            If Not Me.IsColumnNull("Cidade_Terr") Then
                 objTerrenoInfo.Cidade_Terr = Me.Cidade_Terr
             End If
-            If (Me.IsColumnNull("Uf_Terr")) Then
-                SetColumnNull("Uf_Terr")
-            Else
+            If Not Me.IsColumnNull("Uf_Terr") Then
                 objTerrenoInfo.Uf_Terr = Me.Uf_Terr
             End If
-            If (Me.IsColumnNull("Cep_Terr")) Then
-                SetColumnNull("Cep_Terr")
-            Else
+            If Not Me.IsColumnNull("Cep_Terr") Then
                 objTerrenoInfo.Cep_Terr = Me.Cep_Terr
             End If
         End If

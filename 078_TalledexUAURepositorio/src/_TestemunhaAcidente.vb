@@ -782,9 +782,7 @@ Private _joins As JoinsProxy = Nothing
 
             ' A null column is not copied, so the info keeps its default for it. The same applies
             ' to NumEnd_tAcid below.
-            If IsColumnNull("Telefone_tAcid") Then
-                SetColumnNull("Telefone_tAcid")
-            Else
+            If Not IsColumnNull("Telefone_tAcid") Then
                 objInfo.Telefone_tAcid = Me.Telefone_tAcid
             End If
 
@@ -792,9 +790,7 @@ Private _joins As JoinsProxy = Nothing
 
             objInfo.UsrAlt_tAcid = Me.UsrAlt_tAcid
 
-            If IsColumnNull("NumEnd_tAcid") Then
-                SetColumnNull("NumEnd_tAcid")
-            Else
+            If Not IsColumnNull("NumEnd_tAcid") Then
                 objInfo.NumEnd_tAcid = Me.NumEnd_tAcid
             End If
 

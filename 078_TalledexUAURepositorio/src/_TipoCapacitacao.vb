@@ -685,14 +685,10 @@ Public MustInherit Class _TipoCapacitacao
 
 			' For a null column the info field is left unassigned, so the info keeps its own
 			' state for that column.
-			If (Me.IsColumnNull("Descri_TipCapaci")) Then
-				SetColumnNull("Descri_TipCapaci")
-			Else
+			If Not Me.IsColumnNull("Descri_TipCapaci") Then
 				objTipoCapacitacaoInfo.Descri_TipCapaci = Descri_TipCapaci
 			End If
-			If (Me.IsColumnNull("Anexos_tipcapaci")) Then
-				SetColumnNull("Anexos_tipcapaci")
-			Else
+			If Not Me.IsColumnNull("Anexos_tipcapaci") Then
 				objTipoCapacitacaoInfo.Anexos_tipcapaci = Anexos_tipcapaci
 			End If
 

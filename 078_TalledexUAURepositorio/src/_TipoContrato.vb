@@ -497,9 +497,7 @@ return MyBase.LoadFromSql(strUAUADODB + s_Parameter, params, UAUADODB.CommandTyp
 			If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
 
 				objTipoContratoInfo.Cod_TipCon = Me.Cod_TipCon
-				If MyBase.IsColumnNull("Descr_TipCon") Then
-					MyBase.SetColumnNull("Descr_TipCon")
-				Else
+				If Not MyBase.IsColumnNull("Descr_TipCon") Then
 					objTipoContratoInfo.Descr_TipCon = Me.Descr_TipCon
 				End If
 				objTipoContratoInfo.AtInat_TipCon = Me.AtInat_TipCon

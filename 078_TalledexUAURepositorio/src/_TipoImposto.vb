@@ -1338,14 +1338,10 @@ Public MustInherit Class _TipoImposto
 			objTipoImpostoInfo.DataCad_Imp = Me.DataCad_Imp
 			objTipoImpostoInfo.UsrCad_Imp = Me.UsrCad_Imp
 			objTipoImpostoInfo.AtInat_Imp = Me.AtInat_Imp
-			If MyBase.IsColumnNull(ColumnNames.TipoImposto_imp) Then
-				MyBase.SetColumnNull(ColumnNames.TipoImposto_imp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.TipoImposto_imp) Then
 				objTipoImpostoInfo.TipoImposto_imp = Me.TipoImposto_imp
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Anexos_imp) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_imp)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_imp) Then
 				objTipoImpostoInfo.Anexos_imp = Me.Anexos_imp
 			End If
 		End If

@@ -1042,19 +1042,13 @@ Public MustInherit Class _TipoOcorrencia
             objTipoOcorrenciaInfo.Descricao_Toc = Me.Descricao_Toc
             objTipoOcorrenciaInfo.DataCad_Toc = Me.DataCad_Toc
             objTipoOcorrenciaInfo.UsrCad_Toc = Me.UsrCad_Toc
-            If Me.IsColumnNull("Anexos_Toc") Then
-                Me.SetColumnNull("Anexos_Toc")
-            Else
+            If Not Me.IsColumnNull("Anexos_Toc") Then
                 objTipoOcorrenciaInfo.Anexos_Toc = Me.Anexos_Toc
             End If
-            If Me.IsColumnNull("Movimentacao_Toc") Then
-                Me.SetColumnNull("Movimentacao_Toc")
-            Else
+            If Not Me.IsColumnNull("Movimentacao_Toc") Then
                 objTipoOcorrenciaInfo.Movimentacao_Toc = Me.Movimentacao_Toc
             End If
-            If Me.IsColumnNull("Fixo_Toc") Then
-                Me.SetColumnNull("Fixo_Toc")
-            Else
+            If Not Me.IsColumnNull("Fixo_Toc") Then
                 objTipoOcorrenciaInfo.Fixo_Toc = Me.Fixo_Toc
             End If
         End If

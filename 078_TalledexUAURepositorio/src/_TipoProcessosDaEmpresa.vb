@@ -1616,46 +1616,32 @@ Public MustInherit Class _TipoProcessosDaEmpresa
         ' info.
         If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
             mInfo.Num_TipProc = Me.Num_TipProc
-            If MyBase.IsColumnNull(ColumnNames.Descri_TipProc) Then
-                MyBase.SetColumnNull(ColumnNames.Descri_TipProc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Descri_TipProc) Then
                 mInfo.Descri_TipProc = Me.Descri_TipProc
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.Depto_TipProc) Then
-                MyBase.SetColumnNull(ColumnNames.Depto_TipProc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Depto_TipProc) Then
                 mInfo.Depto_TipProc = Me.Depto_TipProc
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.UsrCad_TipProc) Then
-                MyBase.SetColumnNull(ColumnNames.UsrCad_TipProc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrCad_TipProc) Then
                 mInfo.UsrCad_TipProc = Me.UsrCad_TipProc
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DtCad_TipProc) Then
-                MyBase.SetColumnNull(ColumnNames.DtCad_TipProc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtCad_TipProc) Then
                 mInfo.DtCad_TipProc = Me.DtCad_TipProc
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.UsrAlt_TipProc) Then
-                MyBase.SetColumnNull(ColumnNames.UsrAlt_TipProc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.UsrAlt_TipProc) Then
                 mInfo.UsrAlt_TipProc = Me.UsrAlt_TipProc
             End If
 
-            If MyBase.IsColumnNull(ColumnNames.DtAlt_TipProc) Then
-                MyBase.SetColumnNull(ColumnNames.DtAlt_TipProc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DtAlt_TipProc) Then
                 mInfo.DtAlt_TipProc = Me.DtAlt_TipProc
             End If
 
             mInfo.Emp_TipProc = Me.Emp_TipProc
-            If MyBase.IsColumnNull(ColumnNames.Anexos_Tipproc) Then
-                MyBase.SetColumnNull(ColumnNames.Anexos_Tipproc)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Anexos_Tipproc) Then
                 mInfo.Anexos_Tipproc = Me.Anexos_Tipproc
             End If
 

@@ -839,9 +839,7 @@ Public MustInherit Class _TipoRescisao
 
         ' A null CodSefip_Tres is left unset on the Info rather than copied, so callers can
         ' tell it apart from a stored value.
-        If Me.IsColumnNull(ColumnNames.CodSefip_Tres) Then 
-            Me.SetColumnNull(ColumnNames.CodSefip_Tres)
-        Else
+        If Not Me.IsColumnNull(ColumnNames.CodSefip_Tres) Then
             objTipoRescisaoInfo.CodSefip_Tres = Me.CodSefip_Tres
         End If
         

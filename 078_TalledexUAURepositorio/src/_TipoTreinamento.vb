@@ -1150,24 +1150,16 @@ Call ValidaDELETE(objTipoTreinamentoInfo.Num_TipTre)
 
 	' The key is copied without a null check, unlike the other columns.
 	objResultInfo.Num_TipTre = Me.Num_TipTre
-    If MyClass.IsColumnNull("Descri_TipTre")Then
-         MyClass.SetColumnNull("Descri_TipTre")
-      else
+    If Not MyClass.IsColumnNull("Descri_TipTre") Then
     	objResultInfo.Descri_TipTre = Me.Descri_TipTre
 End If 
-    If MyClass.IsColumnNull("Anexos_Tiptre")Then
-         MyClass.SetColumnNull("Anexos_Tiptre")
-      else
+    If Not MyClass.IsColumnNull("Anexos_Tiptre") Then
     	objResultInfo.Anexos_Tiptre = Me.Anexos_Tiptre
 End If 
-    If MyClass.IsColumnNull("CodTreinaESocial_TipTre")Then
-         MyClass.SetColumnNull("CodTreinaESocial_TipTre")
-      else
+    If Not MyClass.IsColumnNull("CodTreinaESocial_TipTre") Then
     	objResultInfo.CodTreinaESocial_TipTre = Me.CodTreinaESocial_TipTre
 End If 
-    If MyClass.IsColumnNull("TipoTreinaESocial_TipTre")Then
-         MyClass.SetColumnNull("TipoTreinaESocial_TipTre")
-      else
+    If Not MyClass.IsColumnNull("TipoTreinaESocial_TipTre") Then
     	objResultInfo.TipoTreinaESocial_TipTre = Me.TipoTreinaESocial_TipTre
 End If 
 	Return objResultInfo	

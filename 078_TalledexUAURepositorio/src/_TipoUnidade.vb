@@ -454,9 +454,7 @@ Public MustInherit Class _TipoUnidade
 			objTipoUnidadeInfo.Descricao_Tun = Me.Descricao_Tun
 			objTipoUnidadeInfo.UsrAlt_TUn = Me.UsrAlt_TUn
 			' When the date column is null, DataAlt_TUn on the returned info is left unset.
-			If Me.IsColumnNull(ColumnNames.DataAlt_TUn) Then
-				Me.SetColumnNull(ColumnNames.DataAlt_TUn)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_TUn) Then
 				objTipoUnidadeInfo.DataAlt_TUn = Me.DataAlt_TUn
 			End If
 		End If

@@ -812,14 +812,10 @@ Public MustInherit Class _TipoVacinas
 		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objTipoVacinasInfo.Num_TVac = Me.Num_TVac
 			objTipoVacinasInfo.Descricao_TVac = Me.Descricao_TVac
-			If Me.IsColumnNull("UsrCad_TVac") Then
-				Me.SetColumnNull("UsrCad_TVac")
-			Else
+			If Not Me.IsColumnNull("UsrCad_TVac") Then
 				objTipoVacinasInfo.UsrCad_TVac = Me.UsrCad_TVac
 			End If
-			If Me.IsColumnNull("DataCad_TVac") Then
-				Me.SetColumnNull("DataCad_TVac")
-			Else
+			If Not Me.IsColumnNull("DataCad_TVac") Then
 				objTipoVacinasInfo.DataCad_TVac = Me.DataCad_TVac
 			End If
 		End If

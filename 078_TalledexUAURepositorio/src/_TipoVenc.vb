@@ -2103,9 +2103,7 @@ Public MustInherit Class _TipoVenc
             objTipoVencInfo.TipoInt_tv = TipoInt_tv
 
             ' A NULL TipoCont_tv or Anexos_Tv leaves the info field at its default.
-            If Me.IsColumnNull(ColumnNames.TipoCont_tv) Then
-                Me.SetColumnNull(ColumnNames.TipoCont_tv)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.TipoCont_tv) Then
                 objTipoVencInfo.TipoCont_tv = TipoCont_tv
             End If
 
@@ -2115,9 +2113,7 @@ Public MustInherit Class _TipoVenc
 
             objTipoVencInfo.AtInat_tv = AtInat_tv
 
-            If Me.IsColumnNull(ColumnNames.Anexos_Tv) Then
-                Me.SetColumnNull(ColumnNames.Anexos_Tv)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Anexos_Tv) Then
                 objTipoVencInfo.Anexos_Tv = Anexos_Tv
             End If
 

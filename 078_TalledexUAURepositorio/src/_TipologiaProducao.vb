@@ -949,14 +949,10 @@ End Class
 			If  Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 			objTipologiaProducaoInfo.Codigo_tipprod = Me.Codigo_tipprod
 			objTipologiaProducaoInfo.Descricao_tipprod = Me.Descricao_tipprod
-			IF (Me.IsColumnNull(ColumnNames.Anexos_tipprod )) Then 
-				Me.SetColumnNull(ColumnNames.Anexos_tipprod )
-			Else 
+			If Not Me.IsColumnNull(ColumnNames.Anexos_tipprod ) Then
 				objTipologiaProducaoInfo.Anexos_tipprod = Me.Anexos_tipprod
 			End If
-			IF (Me.IsColumnNull(ColumnNames.AtInat_tipprod )) Then 
-				Me.SetColumnNull(ColumnNames.AtInat_tipprod )
-			Else 
+			If Not Me.IsColumnNull(ColumnNames.AtInat_tipprod ) Then
 				objTipologiaProducaoInfo.AtInat_tipprod = Me.AtInat_tipprod
 			End If
 			End If

@@ -2291,8 +2291,7 @@ Public MustInherit Class _TituloDDA
     ''' row, that is, when the view is at neither BOF nor EOF. Otherwise every property of the
     ''' result is at its default. For a null column, the info property keeps its default
     ''' (Nothing, 0 or DateTime.MinValue) and the info's own null flag is not set.
-    ''' IsColumnNull on the result therefore reports False for that column. The SetColumnNull
-    ''' calls below act on this entity, not on the info.
+    ''' IsColumnNull on the result therefore reports False for that column.
     ''' </summary>
     Public Function GetInfoData() As TituloDDAInfo
         Dim objTituloDDAInfo As TituloDDAInfo = New TituloDDAInfo()
@@ -2300,81 +2299,55 @@ Public MustInherit Class _TituloDDA
             objTituloDDAInfo.Id_tdda = Me.Id_tdda
             objTituloDDAInfo.IdDda_tdda = Me.IdDda_tdda
             ' A propriedade CpfCnpj_tdda pode ser nula?
-            If Me.IsColumnNull("CpfCnpj_tdda") Then
-                Me.SetColumnNull("CpfCnpj_tdda")
-            Else
+            If Not Me.IsColumnNull("CpfCnpj_tdda") Then
                 objTituloDDAInfo.CpfCnpj_tdda = Me.CpfCnpj_tdda
             End If
             ' A propriedade CodPes_tdda pode ser nula?
-            If Me.IsColumnNull("CodPes_tdda") Then
-                Me.SetColumnNull("CodPes_tdda")
-            Else
+            If Not Me.IsColumnNull("CodPes_tdda") Then
                 objTituloDDAInfo.CodPes_tdda = Me.CodPes_tdda
             End If
             ' A propriedade Status_tdda pode ser nula?
-            If Me.IsColumnNull("Status_tdda") Then
-                Me.SetColumnNull("Status_tdda")
-            Else
+            If Not Me.IsColumnNull("Status_tdda") Then
                 objTituloDDAInfo.Status_tdda = Me.Status_tdda
             End If
             ' A propriedade Valor_tdda pode ser nula?
-            If Me.IsColumnNull("Valor_tdda") Then
-                Me.SetColumnNull("Valor_tdda")
-            Else
+            If Not Me.IsColumnNull("Valor_tdda") Then
                 objTituloDDAInfo.Valor_tdda = Me.Valor_tdda
             End If
             ' A propriedade DtVencimento_tdda pode ser nula?
-            If Me.IsColumnNull("DtVencimento_tdda") Then
-                Me.SetColumnNull("DtVencimento_tdda")
-            Else
+            If Not Me.IsColumnNull("DtVencimento_tdda") Then
                 objTituloDDAInfo.DtVencimento_tdda = Me.DtVencimento_tdda
             End If
             ' A propriedade CodigoBarra_tdda pode ser nula?
-            If Me.IsColumnNull("CodigoBarra_tdda") Then
-                Me.SetColumnNull("CodigoBarra_tdda")
-            Else
+            If Not Me.IsColumnNull("CodigoBarra_tdda") Then
                 objTituloDDAInfo.CodigoBarra_tdda = Me.CodigoBarra_tdda
             End If
             ' A propriedade NossoNumero_tdda pode ser nula?
-            If Me.IsColumnNull("NossoNumero_tdda") Then
-                Me.SetColumnNull("NossoNumero_tdda")
-            Else
+            If Not Me.IsColumnNull("NossoNumero_tdda") Then
                 objTituloDDAInfo.NossoNumero_tdda = Me.NossoNumero_tdda
             End If
             ' A propriedade Mensagem_tdda pode ser nula?
-            If Me.IsColumnNull("Mensagem_tdda") Then
-                Me.SetColumnNull("Mensagem_tdda")
-            Else
+            If Not Me.IsColumnNull("Mensagem_tdda") Then
                 objTituloDDAInfo.Mensagem_tdda = Me.Mensagem_tdda
             End If
             ' A propriedade Mensagem2_tdda pode ser nula?
-            If Me.IsColumnNull("Mensagem2_tdda") Then
-                Me.SetColumnNull("Mensagem2_tdda")
-            Else
+            If Not Me.IsColumnNull("Mensagem2_tdda") Then
                 objTituloDDAInfo.Mensagem2_tdda = Me.Mensagem2_tdda
             End If
             ' A propriedade CodigoProtesto_tdda pode ser nula?
-            If Me.IsColumnNull("CodigoProtesto_tdda") Then
-                Me.SetColumnNull("CodigoProtesto_tdda")
-            Else
+            If Not Me.IsColumnNull("CodigoProtesto_tdda") Then
                 objTituloDDAInfo.CodigoProtesto_tdda = Me.CodigoProtesto_tdda
             End If
             ' A propriedade DiasProtesto_tdda pode ser nula?
-            If Me.IsColumnNull("DiasProtesto_tdda") Then
-                Me.SetColumnNull("DiasProtesto_tdda")
-            Else
+            If Not Me.IsColumnNull("DiasProtesto_tdda") Then
                 objTituloDDAInfo.DiasProtesto_tdda = Me.DiasProtesto_tdda
             End If
             ' A propriedade DtLimitePgto_tdda pode ser nula?
-            If Me.IsColumnNull("DtLimitePgto_tdda") Then
-                Me.SetColumnNull("DtLimitePgto_tdda")
-            Else
+            If Not Me.IsColumnNull("DtLimitePgto_tdda") Then
                 objTituloDDAInfo.DtLimitePgto_tdda = Me.DtLimitePgto_tdda
             End If
             ' A propriedade NomeFornecedor_tdda pode ser nula?
-            If Me.IsColumnNull("NomeFornecedor_tdda") Then
-                Me.SetColumnNull("NomeFornecedor_tdda")
-            Else
+            If Not Me.IsColumnNull("NomeFornecedor_tdda") Then
                 objTituloDDAInfo.NomeFornecedor_tdda = Me.NomeFornecedor_tdda
             End If
         End If

@@ -572,63 +572,43 @@ Partial Public MustInherit Class _TransfBco
             ' Column names here are string literals rather than ColumnNames, so renaming a column
             ' means changing these strings as well as TransfBcoColumnNames. When the column is
             ' null, the data object's field is not assigned and keeps its default.
-            If IsColumnNull("BcoCred_tb") Then
-                SetColumnNull("BcoCred_tb")
-            Else
+            If Not IsColumnNull("BcoCred_tb") Then
                 MyTransfBcoInfo.BcoCred_tb = BcoCred_tb
             End If
 
-            If IsColumnNull("ContaCred_tb") Then
-                SetColumnNull("ContaCred_tb")
-            Else
+            If Not IsColumnNull("ContaCred_tb") Then
                 MyTransfBcoInfo.ContaCred_tb = ContaCred_tb
             End If
 
-            If IsColumnNull("Valor_tb") Then
-                SetColumnNull("Valor_tb")
-            Else
+            If Not IsColumnNull("Valor_tb") Then
                 MyTransfBcoInfo.Valor_tb = Valor_tb
             End If
 
-            If IsColumnNull("UsrAlt_tb") Then
-                SetColumnNull("UsrAlt_tb")
-            Else
+            If Not IsColumnNull("UsrAlt_tb") Then
                 MyTransfBcoInfo.UsrAlt_tb = UsrAlt_tb
             End If
 
-            If IsColumnNull("Obs_tb") Then
-                SetColumnNull("Obs_tb")
-            Else
+            If Not IsColumnNull("Obs_tb") Then
                 MyTransfBcoInfo.Obs_tb = Obs_tb
             End If
 
-            If IsColumnNull("Tipo_tb") Then
-                SetColumnNull("Tipo_tb")
-            Else
+            If Not IsColumnNull("Tipo_tb") Then
                 MyTransfBcoInfo.Tipo_tb = Tipo_tb
             End If
 
-            If IsColumnNull("Status_tb") Then
-                SetColumnNull("Status_tb")
-            Else
+            If Not IsColumnNull("Status_tb") Then
                 MyTransfBcoInfo.Status_tb = Status_tb
             End If
 
-            If IsColumnNull("HistLanc_tb") Then
-                SetColumnNull("HistLanc_tb")
-            Else
+            If Not IsColumnNull("HistLanc_tb") Then
                 MyTransfBcoInfo.HistLanc_tb = HistLanc_tb
             End If
 
-            If IsColumnNull("CategMovFin_tb") Then
-                SetColumnNull("CategMovFin_tb")
-            Else
+            If Not IsColumnNull("CategMovFin_tb") Then
                 MyTransfBcoInfo.CategMovFin_tb = CategMovFin_tb
             End If
 
-            If IsColumnNull("Anexos_Tb") Then
-                SetColumnNull("Anexos_Tb")
-            Else
+            If Not IsColumnNull("Anexos_Tb") Then
                 MyTransfBcoInfo.Anexos_Tb = Anexos_Tb
             End If
 
@@ -637,39 +617,27 @@ Partial Public MustInherit Class _TransfBco
 
             MyTransfBcoInfo.DataCad_tb = DataCad_tb
 
-            If IsColumnNull("DataAlt_tb") Then
-                SetColumnNull("DataAlt_tb")
-            Else
+            If Not IsColumnNull("DataAlt_tb") Then
                 MyTransfBcoInfo.DataAlt_tb = DataAlt_tb
             End If
 
-            If IsColumnNull("NossoNumero_tb") Then
-                SetColumnNull("NossoNumero_tb")
-            Else
+            If Not IsColumnNull("NossoNumero_tb") Then
                 MyTransfBcoInfo.NossoNumero_tb = NossoNumero_tb
             End If
 
-            If IsColumnNull("FormaPgto_tb") Then
-                SetColumnNull("FormaPgto_tb")
-            Else
+            If Not IsColumnNull("FormaPgto_tb") Then
                 MyTransfBcoInfo.FormaPgto_tb = FormaPgto_tb
             End If
 
-            If IsColumnNull("TipoPgto_tb") Then
-                SetColumnNull("TipoPgto_tb")
-            Else
+            If Not IsColumnNull("TipoPgto_tb") Then
                 MyTransfBcoInfo.TipoPgto_tb = TipoPgto_tb
             End If
 
-            If IsColumnNull("CapDebito_tb") Then
-                SetColumnNull("CapDebito_tb")
-            Else
+            If Not IsColumnNull("CapDebito_tb") Then
                 MyTransfBcoInfo.CapDebito_tb = CapDebito_tb
             End If
 
-            If IsColumnNull("CapCredito_tb") Then
-                SetColumnNull("CapCredito_tb")
-            Else
+            If Not IsColumnNull("CapCredito_tb") Then
                 MyTransfBcoInfo.CapCredito_tb = CapCredito_tb
             End If
 
@@ -677,9 +645,7 @@ Partial Public MustInherit Class _TransfBco
             ' credit side are optional.
             MyTransfBcoInfo.EmpresaCred_tb = EmpresaCred_tb
 
-            If IsColumnNull("HistLancCred_tb") Then
-                SetColumnNull("HistLancCred_tb")
-            Else
+            If Not IsColumnNull("HistLancCred_tb") Then
                 MyTransfBcoInfo.HistLancCred_tb = HistLancCred_tb
             End If
 
@@ -687,41 +653,29 @@ Partial Public MustInherit Class _TransfBco
 
             MyTransfBcoInfo.Externa_tb = Externa_tb
 
-            If IsColumnNull("ObraDeb_tb") Then
-                SetColumnNull("ObraDeb_tb")
-            Else
+            If Not IsColumnNull("ObraDeb_tb") Then
                 MyTransfBcoInfo.ObraDeb_tb = ObraDeb_tb
             End If
 
-            If IsColumnNull("ObraCred_tb") Then
-                SetColumnNull("ObraCred_tb")
-            Else
+            If Not IsColumnNull("ObraCred_tb") Then
                 MyTransfBcoInfo.ObraCred_tb = ObraCred_tb
             End If
 
-            If IsColumnNull("ConvenioConta_tb") Then
-                SetColumnNull("ConvenioConta_tb")
-            Else
+            If Not IsColumnNull("ConvenioConta_tb") Then
                 MyTransfBcoInfo.ConvenioConta_tb = ConvenioConta_tb
             End If
 
-            If IsColumnNull("CategMovFinDebito_tb") Then
-                SetColumnNull("CategMovFinDebito_tb")
-            Else
+            If Not IsColumnNull("CategMovFinDebito_tb") Then
                 MyTransfBcoInfo.CategMovFinDebito_tb = CategMovFinDebito_tb
             End If
 
-            If IsColumnNull("DataExtratoAud_tb") Then
-                SetColumnNull("DataExtratoAud_tb")
-            Else
+            If Not IsColumnNull("DataExtratoAud_tb") Then
                 MyTransfBcoInfo.DataExtratoAud_tb = DataExtratoAud_tb
             End If
 
             MyTransfBcoInfo.EnviarSPEDReinf_tb = EnviarSPEDReinf_tb
 
-            If IsColumnNull("CodigoTnrr_tb") Then
-                SetColumnNull("CodigoTnrr_tb")
-            Else
+            If Not IsColumnNull("CodigoTnrr_tb") Then
                 MyTransfBcoInfo.CodigoTnrr_tb = CodigoTnrr_tb
             End If
 

@@ -2385,15 +2385,11 @@ Public MustInherit Class _TranspSi
           objTranspSiInfo.Num_TransSi = Me.Num_TransSi 
           ' The nullable columns are copied only when they hold a value. Otherwise the result
           ' keeps the type's default for them.
-          If Me.IsColumnNull(ColumnNames.NumContServico_TransSi) Then
-              Me.SetColumnNull(ColumnNames.NumContServico_TransSi)
-          Else
+          If Not Me.IsColumnNull(ColumnNames.NumContServico_TransSi) Then
               objTranspSiInfo.NumContServico_TransSi = Me.NumContServico_TransSi 
           End If
 
-          If Me.IsColumnNull(ColumnNames.ItemItensContrato_TransSi) Then
-              Me.SetColumnNull(ColumnNames.ItemItensContrato_TransSi)
-          Else
+          If Not Me.IsColumnNull(ColumnNames.ItemItensContrato_TransSi) Then
               objTranspSiInfo.ItemItensContrato_TransSi = Me.ItemItensContrato_TransSi 
           End If
 

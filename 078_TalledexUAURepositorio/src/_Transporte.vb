@@ -822,35 +822,23 @@ Public MustInherit Class _Transporte
             obj.CapIns_Trans = Me.CapIns_Trans
             obj.CondPag_trans = Me.CondPag_trans
             obj.CodForn_trans = Me.CodForn_trans
-            If IsColumnNull(ColumnNames.CodEmp_trans) Then
-                SetColumnNull(ColumnNames.CodEmp_trans)
-            Else
+            If Not IsColumnNull(ColumnNames.CodEmp_trans) Then
                 obj.CodEmp_trans = Me.CodEmp_trans
             End If
-            If IsColumnNull(ColumnNames.Datavenc_trans) Then
-                SetColumnNull(ColumnNames.Datavenc_trans)
-            Else
+            If Not IsColumnNull(ColumnNames.Datavenc_trans) Then
                 obj.Datavenc_trans = Me.Datavenc_trans
             End If
-            If IsColumnNull(ColumnNames.Valor_trans) Then
-                SetColumnNull(ColumnNames.Valor_trans)
-            Else
+            If Not IsColumnNull(ColumnNames.Valor_trans) Then
                 obj.Valor_trans = Me.Valor_trans
             End If
             obj.Diluido_trans = Me.Diluido_trans
-            If IsColumnNull(ColumnNames.HistLanc_Trans) Then
-                SetColumnNull(ColumnNames.HistLanc_Trans)
-            Else
+            If Not IsColumnNull(ColumnNames.HistLanc_Trans) Then
                 obj.HistLanc_Trans = Me.HistLanc_Trans
             End If
-            If IsColumnNull(ColumnNames.CategMovFin_Trans) Then
-                SetColumnNull(ColumnNames.CategMovFin_Trans)
-            Else
+            If Not IsColumnNull(ColumnNames.CategMovFin_Trans) Then
                 obj.CategMovFin_Trans = Me.CategMovFin_Trans
             End If
-            If IsColumnNull(ColumnNames.HistLancPago_Trans) Then
-                SetColumnNull(ColumnNames.HistLancPago_Trans)
-            Else
+            If Not IsColumnNull(ColumnNames.HistLancPago_Trans) Then
                 obj.HistLancPago_Trans = Me.HistLancPago_Trans
             End If
 

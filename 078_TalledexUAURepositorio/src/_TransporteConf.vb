@@ -2349,14 +2349,10 @@ Dim objTransporteConfCurrent As New TransporteConf()
 			info.CodEmp_trans = CodEmp_trans
 			' For a null column the info value is left unassigned, so it keeps the default that
 			' TransporteConfInfo gives it.
-			if (MyBase.IsColumnNull("Datavenc_trans")) then
-			Call MyBase.SetColumnNull("Datavenc_trans")
-			else
+			If Not MyBase.IsColumnNull("Datavenc_trans") Then
 			info.Datavenc_trans = Datavenc_trans
 			end if
-			if (MyBase.IsColumnNull("Valor_trans")) then
-			Call MyBase.SetColumnNull("Valor_trans")
-			else
+			If Not MyBase.IsColumnNull("Valor_trans") Then
 			info.Valor_trans = Valor_trans
 			end if
 

@@ -1271,9 +1271,7 @@ Public MustInherit Class _Trecho
 			objTrecho.DataAlt_Trec = Me.DataAlt_Trec
 			' When Anexos_Trec is null in the row, the returned object keeps its own default for
 			' that field.
-			If MyBase.IsColumnNull("Anexos_Trec") Then
-				MyBase.SetColumnNull("Anexos_Trec")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_Trec") Then
 				objTrecho.Anexos_Trec = Me.Anexos_Trec	
 			End If
 		End If

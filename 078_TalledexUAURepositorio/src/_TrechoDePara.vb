@@ -549,9 +549,7 @@ Public MustInherit Class _TrechoDePara
 			objTrechoDeParaInfo.NumTrec_tredp = Me.NumTrec_tredp 
 			objTrechoDeParaInfo.NumEmpB_tredp = Me.NumEmpB_tredp 
 			objTrechoDeParaInfo.NumTrecExterno_tredp = Me.NumTrecExterno_tredp 
-			If (IsColumnNull("NumCid_tredp")) Then
-				SetColumnNull("NumCid_tredp")
-			Else
+			If Not IsColumnNull("NumCid_tredp") Then
 				objTrechoDeParaInfo.NumCid_tredp = Me.NumCid_tredp 
 			End If
 		End If

@@ -1933,24 +1933,16 @@ Public MustInherit Class _TributacaoViabilidade
     		objTributacaoViabilidadeInfo.NumContEmpreeSet_tribviab = Me.NumContEmpreeSet_tribviab 
     		objTributacaoViabilidadeInfo.CodEmpreeSet_tribviab = Me.CodEmpreeSet_tribviab 
     		objTributacaoViabilidadeInfo.EmpSet_tribviab = Me.EmpSet_tribviab 
-    		If Me.IsColumnNull(ColumnNames.AliqBaseCSLL_tribviab) Then
-    			 Me.SetColumnNull(ColumnNames.AliqBaseCSLL_tribviab) 
-    		Else
+    		If Not Me.IsColumnNull(ColumnNames.AliqBaseCSLL_tribviab) Then
     			objTributacaoViabilidadeInfo.AliqBaseCSLL_tribviab = Me.AliqBaseCSLL_tribviab 
     		End If
-    		If Me.IsColumnNull(ColumnNames.AliqBaseIR_tribviab) Then
-    			 Me.SetColumnNull(ColumnNames.AliqBaseIR_tribviab) 
-    		Else
+    		If Not Me.IsColumnNull(ColumnNames.AliqBaseIR_tribviab) Then
     			objTributacaoViabilidadeInfo.AliqBaseIR_tribviab = Me.AliqBaseIR_tribviab 
     		End If
-    		If Me.IsColumnNull(ColumnNames.LimiteExcedenteIR_tribviab) Then
-    			 Me.SetColumnNull(ColumnNames.LimiteExcedenteIR_tribviab) 
-    		Else
+    		If Not Me.IsColumnNull(ColumnNames.LimiteExcedenteIR_tribviab) Then
     			objTributacaoViabilidadeInfo.LimiteExcedenteIR_tribviab = Me.LimiteExcedenteIR_tribviab 
     		End If
-    		If Me.IsColumnNull(ColumnNames.AliqExcedenteIR_tribviab) Then
-    			 Me.SetColumnNull(ColumnNames.AliqExcedenteIR_tribviab) 
-    		Else
+    		If Not Me.IsColumnNull(ColumnNames.AliqExcedenteIR_tribviab) Then
     			objTributacaoViabilidadeInfo.AliqExcedenteIR_tribviab = Me.AliqExcedenteIR_tribviab 
     		End If
     		objTributacaoViabilidadeInfo.UsrAlt_tribviab = Me.UsrAlt_tribviab 

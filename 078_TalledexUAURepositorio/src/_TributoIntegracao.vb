@@ -1163,72 +1163,46 @@ Me.ArmazenarPosicaoEFiltro()
     tmp.Num_tri = Me.Num_tri 
     tmp.Tipo_tri = Me.Tipo_tri 
    ' A null column leaves the matching member of tmp unassigned.
-   If MyBase.IsColumnNull("LoteRegistros_tri") Then
-	MyBase.SetColumnNull("LoteRegistros_tri")
-Else		    
+   If Not MyBase.IsColumnNull("LoteRegistros_tri") Then
     tmp.LoteRegistros_tri = Me.LoteRegistros_tri 
 End If
-   If MyBase.IsColumnNull("Obs_tri") Then
-	MyBase.SetColumnNull("Obs_tri")
-Else		    
+   If Not MyBase.IsColumnNull("Obs_tri") Then
     tmp.Obs_tri = Me.Obs_tri 
 End If
     tmp.CodPgto_tri = Me.CodPgto_tri 
-   If MyBase.IsColumnNull("CodPgtoVariacao_tri") Then
-	MyBase.SetColumnNull("CodPgtoVariacao_tri")
-Else		    
+   If Not MyBase.IsColumnNull("CodPgtoVariacao_tri") Then
     tmp.CodPgtoVariacao_tri = Me.CodPgtoVariacao_tri 
 End If
     tmp.Status_tri = Me.Status_tri 
-   If MyBase.IsColumnNull("DataComp_tri") Then
-	MyBase.SetColumnNull("DataComp_tri")
-Else		    
+   If Not MyBase.IsColumnNull("DataComp_tri") Then
     tmp.DataComp_tri = Me.DataComp_tri 
 End If
     tmp.TipoIdent_tri = Me.TipoIdent_tri 
-   If MyBase.IsColumnNull("Ident_tri") Then
-	MyBase.SetColumnNull("Ident_tri")
-Else		    
+   If Not MyBase.IsColumnNull("Ident_tri") Then
     tmp.Ident_tri = Me.Ident_tri 
 End If
-   If MyBase.IsColumnNull("ValJuro_tri") Then
-	MyBase.SetColumnNull("ValJuro_tri")
-Else		    
+   If Not MyBase.IsColumnNull("ValJuro_tri") Then
     tmp.ValJuro_tri = Me.ValJuro_tri 
 End If
-   If MyBase.IsColumnNull("ValMulta_tri") Then
-	MyBase.SetColumnNull("ValMulta_tri")
-Else		    
+   If Not MyBase.IsColumnNull("ValMulta_tri") Then
     tmp.ValMulta_tri = Me.ValMulta_tri 
 End If
-   If MyBase.IsColumnNull("ValCorrecao_tri") Then
-	MyBase.SetColumnNull("ValCorrecao_tri")
-Else		    
+   If Not MyBase.IsColumnNull("ValCorrecao_tri") Then
     tmp.ValCorrecao_tri = Me.ValCorrecao_tri 
 End If
-   If MyBase.IsColumnNull("LacreParcela_tri") Then
-	MyBase.SetColumnNull("LacreParcela_tri")
-Else		    
+   If Not MyBase.IsColumnNull("LacreParcela_tri") Then
     tmp.LacreParcela_tri = Me.LacreParcela_tri 
 End If
-   If MyBase.IsColumnNull("Referencia_tri") Then
-	MyBase.SetColumnNull("Referencia_tri")
-Else		    
+   If Not MyBase.IsColumnNull("Referencia_tri") Then
     tmp.Referencia_tri = Me.Referencia_tri 
 End If
-   If MyBase.IsColumnNull("DataVenc_tri") Then
-	MyBase.SetColumnNull("DataVenc_tri")
-Else		    
+   If Not MyBase.IsColumnNull("DataVenc_tri") Then
     tmp.DataVenc_tri = Me.DataVenc_tri 
 End If
-   If MyBase.IsColumnNull("TipoImposto_tri") Then
-	MyBase.SetColumnNull("TipoImposto_tri")
-Else		    
+   If Not MyBase.IsColumnNull("TipoImposto_tri") Then
     tmp.TipoImposto_tri = Me.TipoImposto_tri 
 End If
-   If MyBase.IsColumnNull("CodPes_tri") Then
-	MyBase.SetColumnNull("CodPes_tri")
-Else		    
+   If Not MyBase.IsColumnNull("CodPes_tri") Then
     tmp.CodPes_tri = Me.CodPes_tri 
 End If
             End If

@@ -2238,39 +2238,27 @@ Public MustInherit Class _TributoVincProc
                 objInfo.NumProc_tvp = Me.NumProc_tvp 
                 objInfo.NumParcProc_tvp = Me.NumParcProc_tvp 
                 ' A NULL column leaves the matching info field unset instead of copying a value.
-                If Me.IsColumnNull(ColumnNames.NumCimp_tvp) Then
-                    Me.SetColumnNull(ColumnNames.NumCimp_tvp)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.NumCimp_tvp) Then
                     objInfo.NumCimp_tvp = Me.NumCimp_tvp 
                 End If
 
-                If Me.IsColumnNull(ColumnNames.CodPgto_tvp) Then
-                    Me.SetColumnNull(ColumnNames.CodPgto_tvp)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.CodPgto_tvp) Then
                     objInfo.CodPgto_tvp = Me.CodPgto_tvp 
                 End If
 
-                If Me.IsColumnNull(ColumnNames.TipoImposto_tvp) Then
-                    Me.SetColumnNull(ColumnNames.TipoImposto_tvp)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.TipoImposto_tvp) Then
                     objInfo.TipoImposto_tvp = Me.TipoImposto_tvp 
                 End If
 
-                If Me.IsColumnNull(ColumnNames.CodPgtoVariacao_tvp) Then
-                    Me.SetColumnNull(ColumnNames.CodPgtoVariacao_tvp)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.CodPgtoVariacao_tvp) Then
                     objInfo.CodPgtoVariacao_tvp = Me.CodPgtoVariacao_tvp 
                 End If
 
-                If Me.IsColumnNull(ColumnNames.Periodicidade_tvp) Then
-                    Me.SetColumnNull(ColumnNames.Periodicidade_tvp)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.Periodicidade_tvp) Then
                     objInfo.Periodicidade_tvp = Me.Periodicidade_tvp 
                 End If
 
-                If Me.IsColumnNull(ColumnNames.DebitoScpInc_tvp) Then
-                    Me.SetColumnNull(ColumnNames.DebitoScpInc_tvp)
-                Else
+                If Not Me.IsColumnNull(ColumnNames.DebitoScpInc_tvp) Then
                     objInfo.DebitoScpInc_tvp = Me.DebitoScpInc_tvp 
                 End If
 

@@ -535,9 +535,7 @@ Public MustInherit Class _Unidade
 			objInfo.Cod_Un = Me.Cod_Un
 			objInfo.Descricao_Un = Me.Descricao_Un
 			objInfo.AtInat_Un = Me.AtInat_Un
-			If MyBase.IsColumnNull(ColumnNames.Anexos_Un) Then
-				MyBase.SetColumnNull(ColumnNames.Anexos_Un)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Anexos_Un) Then
 				objInfo.Anexos_Un = Me.Anexos_Un
 			End If
 			objInfo.TipoUnidade_Un = Me.TipoUnidade_Un

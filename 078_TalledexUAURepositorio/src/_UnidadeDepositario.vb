@@ -1210,19 +1210,13 @@ Public MustInherit Class _UnidadeDepositario
 			objUnidadeDepositarioInfo.CodPes_und = CodPes_und
 			' When a nullable column is null, the matching property of the returned object is not
 			' assigned and keeps its default value.
-			If IsColumnNull(ColumnNames.PorcDeposito_Und) Then
-					SetColumnNull(ColumnNames.PorcDeposito_Und)
-			Else
+			If Not IsColumnNull(ColumnNames.PorcDeposito_Und) Then
 					objUnidadeDepositarioInfo.PorcDeposito_Und = PorcDeposito_Und
 			End If
-			If IsColumnNull(ColumnNames.UsrCad_und) Then
-					SetColumnNull(ColumnNames.UsrCad_und)
-			Else
+			If Not IsColumnNull(ColumnNames.UsrCad_und) Then
 					objUnidadeDepositarioInfo.UsrCad_und = UsrCad_und
 			End If
-			If IsColumnNull(ColumnNames.DataCad_und) Then
-					SetColumnNull(ColumnNames.DataCad_und)
-			Else
+			If Not IsColumnNull(ColumnNames.DataCad_und) Then
 					objUnidadeDepositarioInfo.DataCad_und = DataCad_und
 			End If
 			objUnidadeDepositarioInfo.TipoRepasse_und = TipoRepasse_und

@@ -1419,9 +1419,7 @@ Public MustInherit Class _UnidadeEspelho
 			objUnidadeEspelhoInfo.StatusUnid_une = StatusUnid_une
 			objUnidadeEspelhoInfo.DataImg_une = DataImg_une
 			' When the column is null, the info's DataImgPortal_une is left unassigned.
-			If MyBase.IsColumnNull("DataImgPortal_une") Then
-				MyBase.SetColumnNull("DataImgPortal_une")
-			Else
+			If Not MyBase.IsColumnNull("DataImgPortal_une") Then
 				objUnidadeEspelhoInfo.DataImgPortal_une = DataImgPortal_une
 			End If
 		End If

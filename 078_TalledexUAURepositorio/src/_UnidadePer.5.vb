@@ -68,323 +68,197 @@ Partial Public MustInherit Class _UnidadePer
 			' A null column is not copied, so the info property keeps its initial value. The
 			' column name strings here must match the names returned by UnidadePerColumnNames,
 			' including their capitalization.
-			If MyBase.IsColumnNull("Obra_unid") Then
-				MyBase.SetColumnNull("Obra_unid")
-			Else
+			If Not MyBase.IsColumnNull("Obra_unid") Then
 				objInfo.Obra_unid = Me.Obra_unid
 			End If
-			If MyBase.IsColumnNull("Qtde_unid") Then
-				MyBase.SetColumnNull("Qtde_unid")
-			Else
+			If Not MyBase.IsColumnNull("Qtde_unid") Then
 				objInfo.Qtde_unid = Me.Qtde_unid
 			End If
 			objInfo.Vendido_unid = Me.Vendido_unid
-			If MyBase.IsColumnNull("Codigo_Unid") Then
-				MyBase.SetColumnNull("Codigo_Unid")
-			Else
+			If Not MyBase.IsColumnNull("Codigo_Unid") Then
 				objInfo.Codigo_Unid = Me.Codigo_Unid
 			End If
-			If MyBase.IsColumnNull("PorcentPr_Unid") Then
-				MyBase.SetColumnNull("PorcentPr_Unid")
-			Else
+			If Not MyBase.IsColumnNull("PorcentPr_Unid") Then
 				objInfo.PorcentPr_Unid = Me.PorcentPr_Unid
 			End If
-			If MyBase.IsColumnNull("C1_unid") Then
-				MyBase.SetColumnNull("C1_unid")
-			Else
+			If Not MyBase.IsColumnNull("C1_unid") Then
 				objInfo.C1_unid = Me.C1_unid
 			End If
-			If MyBase.IsColumnNull("C2_unid") Then
-				MyBase.SetColumnNull("C2_unid")
-			Else
+			If Not MyBase.IsColumnNull("C2_unid") Then
 				objInfo.C2_unid = Me.C2_unid
 			End If
-			If MyBase.IsColumnNull("C3_unid") Then
-				MyBase.SetColumnNull("C3_unid")
-			Else
+			If Not MyBase.IsColumnNull("C3_unid") Then
 				objInfo.C3_unid = Me.C3_unid
 			End If
-			If MyBase.IsColumnNull("C4_unid") Then
-				MyBase.SetColumnNull("C4_unid")
-			Else
+			If Not MyBase.IsColumnNull("C4_unid") Then
 				objInfo.C4_unid = Me.C4_unid
 			End If
-			If MyBase.IsColumnNull("C5_unid") Then
-				MyBase.SetColumnNull("C5_unid")
-			Else
+			If Not MyBase.IsColumnNull("C5_unid") Then
 				objInfo.C5_unid = Me.C5_unid
 			End If
-			If MyBase.IsColumnNull("C6_unid") Then
-				MyBase.SetColumnNull("C6_unid")
-			Else
+			If Not MyBase.IsColumnNull("C6_unid") Then
 				objInfo.C6_unid = Me.C6_unid
 			End If
-			If MyBase.IsColumnNull("C7_unid") Then
-				MyBase.SetColumnNull("C7_unid")
-			Else
+			If Not MyBase.IsColumnNull("C7_unid") Then
 				objInfo.C7_unid = Me.C7_unid
 			End If
-			If MyBase.IsColumnNull("C8_unid") Then
-				MyBase.SetColumnNull("C8_unid")
-			Else
+			If Not MyBase.IsColumnNull("C8_unid") Then
 				objInfo.C8_unid = Me.C8_unid
 			End If
-			If MyBase.IsColumnNull("C9_unid") Then
-				MyBase.SetColumnNull("C9_unid")
-			Else
+			If Not MyBase.IsColumnNull("C9_unid") Then
 				objInfo.C9_unid = Me.C9_unid
 			End If
-			If MyBase.IsColumnNull("C10_unid") Then
-				MyBase.SetColumnNull("C10_unid")
-			Else
+			If Not MyBase.IsColumnNull("C10_unid") Then
 				objInfo.C10_unid = Me.C10_unid
 			End If
-			If MyBase.IsColumnNull("C11_unid") Then
-				MyBase.SetColumnNull("C11_unid")
-			Else
+			If Not MyBase.IsColumnNull("C11_unid") Then
 				objInfo.C11_unid = Me.C11_unid
 			End If
-			If MyBase.IsColumnNull("C12_unid") Then
-				MyBase.SetColumnNull("C12_unid")
-			Else
+			If Not MyBase.IsColumnNull("C12_unid") Then
 				objInfo.C12_unid = Me.C12_unid
 			End If
-			If MyBase.IsColumnNull("C13_unid") Then
-				MyBase.SetColumnNull("C13_unid")
-			Else
+			If Not MyBase.IsColumnNull("C13_unid") Then
 				objInfo.C13_unid = Me.C13_unid
 			End If
-			If MyBase.IsColumnNull("C14_unid") Then
-				MyBase.SetColumnNull("C14_unid")
-			Else
+			If Not MyBase.IsColumnNull("C14_unid") Then
 				objInfo.C14_unid = Me.C14_unid
 			End If
-			If MyBase.IsColumnNull("C15_unid") Then
-				MyBase.SetColumnNull("C15_unid")
-			Else
+			If Not MyBase.IsColumnNull("C15_unid") Then
 				objInfo.C15_unid = Me.C15_unid
 			End If
-			If MyBase.IsColumnNull("C16_unid") Then
-				MyBase.SetColumnNull("C16_unid")
-			Else
+			If Not MyBase.IsColumnNull("C16_unid") Then
 				objInfo.C16_unid = Me.C16_unid
 			End If
-			If MyBase.IsColumnNull("C17_unid") Then
-				MyBase.SetColumnNull("C17_unid")
-			Else
+			If Not MyBase.IsColumnNull("C17_unid") Then
 				objInfo.C17_unid = Me.C17_unid
 			End If
-			If MyBase.IsColumnNull("C18_unid") Then
-				MyBase.SetColumnNull("C18_unid")
-			Else
+			If Not MyBase.IsColumnNull("C18_unid") Then
 				objInfo.C18_unid = Me.C18_unid
 			End If
-			If MyBase.IsColumnNull("C19_unid") Then
-				MyBase.SetColumnNull("C19_unid")
-			Else
+			If Not MyBase.IsColumnNull("C19_unid") Then
 				objInfo.C19_unid = Me.C19_unid
 			End If
-			If MyBase.IsColumnNull("C20_unid") Then
-				MyBase.SetColumnNull("C20_unid")
-			Else
+			If Not MyBase.IsColumnNull("C20_unid") Then
 				objInfo.C20_unid = Me.C20_unid
 			End If
-			If MyBase.IsColumnNull("C21_unid") Then
-				MyBase.SetColumnNull("C21_unid")
-			Else
+			If Not MyBase.IsColumnNull("C21_unid") Then
 				objInfo.C21_unid = Me.C21_unid
 			End If
-			If MyBase.IsColumnNull("C22_unid") Then
-				MyBase.SetColumnNull("C22_unid")
-			Else
+			If Not MyBase.IsColumnNull("C22_unid") Then
 				objInfo.C22_unid = Me.C22_unid
 			End If
-			If MyBase.IsColumnNull("C23_unid") Then
-				MyBase.SetColumnNull("C23_unid")
-			Else
+			If Not MyBase.IsColumnNull("C23_unid") Then
 				objInfo.C23_unid = Me.C23_unid
 			End If
-			If MyBase.IsColumnNull("C24_unid") Then
-				MyBase.SetColumnNull("C24_unid")
-			Else
+			If Not MyBase.IsColumnNull("C24_unid") Then
 				objInfo.C24_unid = Me.C24_unid
 			End If
-			If MyBase.IsColumnNull("C25_unid") Then
-				MyBase.SetColumnNull("C25_unid")
-			Else
+			If Not MyBase.IsColumnNull("C25_unid") Then
 				objInfo.C25_unid = Me.C25_unid
 			End If
-			If MyBase.IsColumnNull("C26_unid") Then
-				MyBase.SetColumnNull("C26_unid")
-			Else
+			If Not MyBase.IsColumnNull("C26_unid") Then
 				objInfo.C26_unid = Me.C26_unid
 			End If
-			If MyBase.IsColumnNull("C27_unid") Then
-				MyBase.SetColumnNull("C27_unid")
-			Else
+			If Not MyBase.IsColumnNull("C27_unid") Then
 				objInfo.C27_unid = Me.C27_unid
 			End If
-			If MyBase.IsColumnNull("C28_unid") Then
-				MyBase.SetColumnNull("C28_unid")
-			Else
+			If Not MyBase.IsColumnNull("C28_unid") Then
 				objInfo.C28_unid = Me.C28_unid
 			End If
-			If MyBase.IsColumnNull("C29_unid") Then
-				MyBase.SetColumnNull("C29_unid")
-			Else
+			If Not MyBase.IsColumnNull("C29_unid") Then
 				objInfo.C29_unid = Me.C29_unid
 			End If
-			If MyBase.IsColumnNull("C30_unid") Then
-				MyBase.SetColumnNull("C30_unid")
-			Else
+			If Not MyBase.IsColumnNull("C30_unid") Then
 				objInfo.C30_unid = Me.C30_unid
 			End If
-			If MyBase.IsColumnNull("C31_unid") Then
-				MyBase.SetColumnNull("C31_unid")
-			Else
+			If Not MyBase.IsColumnNull("C31_unid") Then
 				objInfo.C31_unid = Me.C31_unid
 			End If
-			If MyBase.IsColumnNull("C32_unid") Then
-				MyBase.SetColumnNull("C32_unid")
-			Else
+			If Not MyBase.IsColumnNull("C32_unid") Then
 				objInfo.C32_unid = Me.C32_unid
 			End If
-			If MyBase.IsColumnNull("C33_unid") Then
-				MyBase.SetColumnNull("C33_unid")
-			Else
+			If Not MyBase.IsColumnNull("C33_unid") Then
 				objInfo.C33_unid = Me.C33_unid
 			End If
-			If MyBase.IsColumnNull("C34_unid") Then
-				MyBase.SetColumnNull("C34_unid")
-			Else
+			If Not MyBase.IsColumnNull("C34_unid") Then
 				objInfo.C34_unid = Me.C34_unid
 			End If
-			If MyBase.IsColumnNull("C35_unid") Then
-				MyBase.SetColumnNull("C35_unid")
-			Else
+			If Not MyBase.IsColumnNull("C35_unid") Then
 				objInfo.C35_unid = Me.C35_unid
 			End If
-			If MyBase.IsColumnNull("C36_unid") Then
-				MyBase.SetColumnNull("C36_unid")
-			Else
+			If Not MyBase.IsColumnNull("C36_unid") Then
 				objInfo.C36_unid = Me.C36_unid
 			End If
-			If MyBase.IsColumnNull("C37_unid") Then
-				MyBase.SetColumnNull("C37_unid")
-			Else
+			If Not MyBase.IsColumnNull("C37_unid") Then
 				objInfo.C37_unid = Me.C37_unid
 			End If
-			If MyBase.IsColumnNull("C38_unid") Then
-				MyBase.SetColumnNull("C38_unid")
-			Else
+			If Not MyBase.IsColumnNull("C38_unid") Then
 				objInfo.C38_unid = Me.C38_unid
 			End If
-			If MyBase.IsColumnNull("C39_unid") Then
-				MyBase.SetColumnNull("C39_unid")
-			Else
+			If Not MyBase.IsColumnNull("C39_unid") Then
 				objInfo.C39_unid = Me.C39_unid
 			End If
-			If MyBase.IsColumnNull("C40_unid") Then
-				MyBase.SetColumnNull("C40_unid")
-			Else
+			If Not MyBase.IsColumnNull("C40_unid") Then
 				objInfo.C40_unid = Me.C40_unid
 			End If
-			If MyBase.IsColumnNull("C41_unid") Then
-				MyBase.SetColumnNull("C41_unid")
-			Else
+			If Not MyBase.IsColumnNull("C41_unid") Then
 				objInfo.C41_unid = Me.C41_unid
 			End If
-			If MyBase.IsColumnNull("C42_unid") Then
-				MyBase.SetColumnNull("C42_unid")
-			Else
+			If Not MyBase.IsColumnNull("C42_unid") Then
 				objInfo.C42_unid = Me.C42_unid
 			End If
-			If MyBase.IsColumnNull("C43_unid") Then
-				MyBase.SetColumnNull("C43_unid")
-			Else
+			If Not MyBase.IsColumnNull("C43_unid") Then
 				objInfo.C43_unid = Me.C43_unid
 			End If
-			If MyBase.IsColumnNull("C44_unid") Then
-				MyBase.SetColumnNull("C44_unid")
-			Else
+			If Not MyBase.IsColumnNull("C44_unid") Then
 				objInfo.C44_unid = Me.C44_unid
 			End If
-			If MyBase.IsColumnNull("C45_unid") Then
-				MyBase.SetColumnNull("C45_unid")
-			Else
+			If Not MyBase.IsColumnNull("C45_unid") Then
 				objInfo.C45_unid = Me.C45_unid
 			End If
-			If MyBase.IsColumnNull("Anexos_unid") Then
-				MyBase.SetColumnNull("Anexos_unid")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_unid") Then
 				objInfo.Anexos_unid = Me.Anexos_unid
 			End If
-			If MyBase.IsColumnNull("Identificador_unid") Then
-				MyBase.SetColumnNull("Identificador_unid")
-			Else
+			If Not MyBase.IsColumnNull("Identificador_unid") Then
 				objInfo.Identificador_unid = Me.Identificador_unid
 			End If
 			' Like the key columns, these two are read without a null check.
 			objInfo.UsrCad_unid = Me.UsrCad_unid
 			objInfo.DataCad_unid = Me.DataCad_unid
-			If MyBase.IsColumnNull("ValPreco_unid") Then
-				MyBase.SetColumnNull("ValPreco_unid")
-			Else
+			If Not MyBase.IsColumnNull("ValPreco_unid") Then
 				objInfo.ValPreco_unid = Me.ValPreco_unid
 			End If
-			If MyBase.IsColumnNull("FracaoIdeal_unid") Then
-				MyBase.SetColumnNull("FracaoIdeal_unid")
-			Else
+			If Not MyBase.IsColumnNull("FracaoIdeal_unid") Then
 				objInfo.FracaoIdeal_unid = Me.FracaoIdeal_unid
 			End If
-			If MyBase.IsColumnNull("NumObe_unid") Then
-				MyBase.SetColumnNull("NumObe_unid")
-			Else
+			If Not MyBase.IsColumnNull("NumObe_unid") Then
 				objInfo.NumObe_unid = Me.NumObe_unid
 			End If
-			If MyBase.IsColumnNull("ObjEspelhoTop_unid") Then
-				MyBase.SetColumnNull("ObjEspelhoTop_unid")
-			Else
+			If Not MyBase.IsColumnNull("ObjEspelhoTop_unid") Then
 				objInfo.ObjEspelhoTop_unid = Me.ObjEspelhoTop_unid
 			End If
-			If MyBase.IsColumnNull("ObjEspelhoLeft_unid") Then
-				MyBase.SetColumnNull("ObjEspelhoLeft_unid")
-			Else
+			If Not MyBase.IsColumnNull("ObjEspelhoLeft_unid") Then
 				objInfo.ObjEspelhoLeft_unid = Me.ObjEspelhoLeft_unid
 			End If
-			If MyBase.IsColumnNull("PorcentComissao_unid") Then
-				MyBase.SetColumnNull("PorcentComissao_unid")
-			Else
+			If Not MyBase.IsColumnNull("PorcentComissao_unid") Then
 				objInfo.PorcentComissao_unid = Me.PorcentComissao_unid
 			End If
-			If MyBase.IsColumnNull("CodTipProd_unid") Then
-				MyBase.SetColumnNull("CodTipProd_unid")
-			Else
+			If Not MyBase.IsColumnNull("CodTipProd_unid") Then
 				objInfo.CodTipProd_unid = Me.CodTipProd_unid
 			End If
-			If MyBase.IsColumnNull("NumCategStatus_unid") Then
-				MyBase.SetColumnNull("NumCategStatus_unid")
-			Else
+			If Not MyBase.IsColumnNull("NumCategStatus_unid") Then
 				objInfo.NumCategStatus_unid = Me.NumCategStatus_unid
 			End If
-			If MyBase.IsColumnNull("FracaoIdealDecimal_unid") Then
-				MyBase.SetColumnNull("FracaoIdealDecimal_unid")
-			Else
+			If Not MyBase.IsColumnNull("FracaoIdealDecimal_unid") Then
 				objInfo.FracaoIdealDecimal_unid = Me.FracaoIdealDecimal_unid
 			End If
-			If MyBase.IsColumnNull("DataEntregaChaves_unid") Then
-				MyBase.SetColumnNull("DataEntregaChaves_unid")
-			Else
+			If Not MyBase.IsColumnNull("DataEntregaChaves_unid") Then
 				objInfo.DataEntregaChaves_unid = Me.DataEntregaChaves_unid
 			End If
-			If MyBase.IsColumnNull("DataReconhecimentoReceitaMapa_unid") Then
-				MyBase.SetColumnNull("DataReconhecimentoReceitaMapa_unid")
-			Else
+			If Not MyBase.IsColumnNull("DataReconhecimentoReceitaMapa_unid") Then
 				objInfo.DataReconhecimentoReceitaMapa_unid = Me.DataReconhecimentoReceitaMapa_unid
 			End If
-			If MyBase.IsColumnNull("UnidadeVendidaDacao_unid") Then
-				MyBase.SetColumnNull("UnidadeVendidaDacao_unid")
-			Else
+			If Not MyBase.IsColumnNull("UnidadeVendidaDacao_unid") Then
 				objInfo.UnidadeVendidaDacao_unid = Me.UnidadeVendidaDacao_unid
 			End If
 		End If

@@ -1647,9 +1647,7 @@ Public MustInherit Class _UnidadePerHistEntregaChaves
 	objUnidadePerHistEntregaChavesInfo.DataEntregaChaves_unidhec = Me.DataEntregaChaves_unidhec	
 	' When the note is null, the info's Observacao_unidhec is left unassigned instead of being
 	' set from the row.
-	If Me.IsColumnNull("Observacao_unidhec") then
-		Me.SetColumnNull("Observacao_unidhec")
-	Else
+	If Not Me.IsColumnNull("Observacao_unidhec") Then
 	objUnidadePerHistEntregaChavesInfo.Observacao_unidhec = Me.Observacao_unidhec	
 	End If
 	objUnidadePerHistEntregaChavesInfo.DataCad_unidhec = Me.DataCad_unidhec	

@@ -2388,29 +2388,21 @@ Public MustInherit Class _UnidadeProprietario
 				objUnidadeProprietarioInfo.PorcImovel_unp = Me.PorcImovel_unp
 				' When a nullable column is null, the matching info field is not assigned and
 				' keeps its default.
-				If Me.IsColumnNull("UsrCad_unp") Then
-					Me.SetColumnNull("UsrCad_unp")
-				Else
+				If Not Me.IsColumnNull("UsrCad_unp") Then
 					objUnidadeProprietarioInfo.UsrCad_unp = Me.UsrCad_unp
 				End If
 				objUnidadeProprietarioInfo.DataCad_unp = Me.DataCad_unp
-				If Me.IsColumnNull("CobrarCPMF_unp") Then
-					Me.SetColumnNull("CobrarCPMF_unp")
-				Else
+				If Not Me.IsColumnNull("CobrarCPMF_unp") Then
 					objUnidadeProprietarioInfo.CobrarCPMF_unp = Me.CobrarCPMF_unp
 				End If
 				objUnidadeProprietarioInfo.ParticipaSecuritizacao_unp = Me.ParticipaSecuritizacao_unp
 				objUnidadeProprietarioInfo.ParticipaCalcReceita_unp = Me.ParticipaCalcReceita_unp
 				objUnidadeProprietarioInfo.DataVigencia_unp = Me.DataVigencia_unp
-				If Me.IsColumnNull("NumSec_unp") Then
-					Me.SetColumnNull("NumSec_unp")
-				Else
+				If Not Me.IsColumnNull("NumSec_unp") Then
 					objUnidadeProprietarioInfo.NumSec_unp = Me.NumSec_unp
 				End If
 				objUnidadeProprietarioInfo.RateiaBoleto_unp = Me.RateiaBoleto_unp
-				If Me.IsColumnNull("EmpresaCalcReceita_unp") Then
-					Me.SetColumnNull("EmpresaCalcReceita_unp")
-				Else
+				If Not Me.IsColumnNull("EmpresaCalcReceita_unp") Then
 					objUnidadeProprietarioInfo.EmpresaCalcReceita_unp = Me.EmpresaCalcReceita_unp
 				End If
 			End If

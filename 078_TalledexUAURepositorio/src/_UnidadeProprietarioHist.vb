@@ -877,11 +877,7 @@ Public MustInherit Class _UnidadeProprietarioHist
             objUnidadeProprietarioHistInfo.NumPer_unph = NumPer_unph
             objUnidadeProprietarioHistInfo.CodPes_unph = CodPes_unph
             objUnidadeProprietarioHistInfo.PorcImovel_unph = PorcImovel_unph
-            ' SetColumnNull here acts on this entity's current row, not on the info being
-            ' filled.
-            If Me.IsColumnNull(_UnidadeProprietarioHist.ColumnNames.UsrCad_unph) Then
-                SetColumnNull(_UnidadeProprietarioHist.ColumnNames.UsrCad_unph)
-            Else
+            If Not Me.IsColumnNull(_UnidadeProprietarioHist.ColumnNames.UsrCad_unph) Then
                 objUnidadeProprietarioHistInfo.UsrCad_unph = UsrCad_unph
             End If
             objUnidadeProprietarioHistInfo.DataCad_unph = DataCad_unph
@@ -890,9 +886,7 @@ Public MustInherit Class _UnidadeProprietarioHist
             objUnidadeProprietarioHistInfo.NumHist_unph = NumHist_unph
             objUnidadeProprietarioHistInfo.ParticipaSecuritizacao_unph = ParticipaSecuritizacao_unph
             objUnidadeProprietarioHistInfo.ParticipaCalcReceita_unph = ParticipaCalcReceita_unph
-            If Me.IsColumnNull(_UnidadeProprietarioHist.ColumnNames.EmpresaCalcReceita_unph) Then
-                SetColumnNull(_UnidadeProprietarioHist.ColumnNames.EmpresaCalcReceita_unph)
-            Else
+            If Not Me.IsColumnNull(_UnidadeProprietarioHist.ColumnNames.EmpresaCalcReceita_unph) Then
                 objUnidadeProprietarioHistInfo.EmpresaCalcReceita_unph = EmpresaCalcReceita_unph
             End If
         End If

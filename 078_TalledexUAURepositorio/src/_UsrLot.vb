@@ -1161,21 +1161,15 @@ Partial Public MustInherit Class _UsrLot
 					objUsrLotInfo.User_ul = Me.User_ul
 					objUsrLotInfo.Depto_ul = Me.Depto_ul
 
-			If Me.IsColumnNull(ColumnNames.Cargo_ul) Then
-						Me.SetColumnNull(ColumnNames.Cargo_ul)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.Cargo_ul) Then
 					objUsrLotInfo.Cargo_ul = Me.Cargo_ul
 			End If
 
-			If Me.IsColumnNull(ColumnNames.UsrAlt_Ul) Then
-						Me.SetColumnNull(ColumnNames.UsrAlt_Ul)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.UsrAlt_Ul) Then
 					objUsrLotInfo.UsrAlt_Ul = Me.UsrAlt_Ul
 			End If
 
-			If Me.IsColumnNull(ColumnNames.DataAlt_Ul) Then
-						Me.SetColumnNull(ColumnNames.DataAlt_Ul)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.DataAlt_Ul) Then
 					objUsrLotInfo.DataAlt_Ul = Me.DataAlt_Ul
 			End If
 

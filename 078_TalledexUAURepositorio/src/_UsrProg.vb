@@ -1232,9 +1232,7 @@ End Sub
         objUsrProgInfo.[Quem_up] = Me.[Quem_up]
 		        ' A null date is not copied, so the returned info keeps its own default
 		        ' DataCad_Up.
-		        If MyBase.IsColumnNull(_UsrProg.ColumnNames.[DataCad_Up]) Then
-            MyBase.SetColumnNull(_UsrProg.ColumnNames.[DataCad_Up])
-        Else
+		        If Not MyBase.IsColumnNull(_UsrProg.ColumnNames.[DataCad_Up]) Then
             objUsrProgInfo.[DataCad_Up] = Me.[DataCad_Up]
         End If
 				

@@ -1158,26 +1158,18 @@ Public MustInherit Class _UsuarioEmail
 			objUsuarioEmailInfo.ServidorSmtp_UsrEmail = Me.ServidorSmtp_UsrEmail
 			objUsuarioEmailInfo.Usr_UsrEmail = Me.Usr_UsrEmail
 			' A null column leaves the matching info field unset.
-			If (Me.IsColumnNull("UsuarioSMTP_UsrEmail")) Then
-				Me.SetColumnNull("UsuarioSMTP_UsrEmail")
-			Else
+			If Not Me.IsColumnNull("UsuarioSMTP_UsrEmail") Then
 				objUsuarioEmailInfo.UsuarioSMTP_UsrEmail = Me.UsuarioSMTP_UsrEmail
 			End If
 			objUsuarioEmailInfo.SenhaSMTP_UsrEmail = Me.SenhaSMTP_UsrEmail
-			If (Me.IsColumnNull("UsuarioProxy_UsrEmail")) Then
-				Me.SetColumnNull("UsuarioProxy_UsrEmail")
-			Else
+			If Not Me.IsColumnNull("UsuarioProxy_UsrEmail") Then
 				objUsuarioEmailInfo.UsuarioProxy_UsrEmail = Me.UsuarioProxy_UsrEmail
 			End If
-			If (Me.IsColumnNull("SenhaProxy_UsrEmail")) Then
-				Me.SetColumnNull("SenhaProxy_UsrEmail")
-			Else
+			If Not Me.IsColumnNull("SenhaProxy_UsrEmail") Then
 				objUsuarioEmailInfo.SenhaProxy_UsrEmail = Me.SenhaProxy_UsrEmail
 			End If
 			objUsuarioEmailInfo.TipoEnvio_UsrEmail = Me.TipoEnvio_UsrEmail
-			If (Me.IsColumnNull("Token_UsrEmail")) Then
-				Me.SetColumnNull("Token_UsrEmail")
-			Else
+			If Not Me.IsColumnNull("Token_UsrEmail") Then
 				objUsuarioEmailInfo.Token_UsrEmail = Me.Token_UsrEmail
 			End If
 			objUsuarioEmailInfo.Remetente_UsrEmail = Me.Remetente_UsrEmail

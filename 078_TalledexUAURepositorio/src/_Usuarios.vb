@@ -3247,73 +3247,45 @@ Public MustInherit Class _Usuarios
             objInfo.Status_usr = Me.Status_usr
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.Grupo_usr) Then
                 objInfo.Grupo_usr = Me.Grupo_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.Grupo_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.CodCompradorNet_usr) Then
                 objInfo.CodCompradorNet_usr = Me.CodCompradorNet_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.CodCompradorNet_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.CodTelefoneNet_usr) Then
                 objInfo.CodTelefoneNet_usr = Me.CodTelefoneNet_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.CodTelefoneNet_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.CodLoginExpNet_usr) Then
                 objInfo.CodLoginExpNet_usr = Me.CodLoginExpNet_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.CodLoginExpNet_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.Anexos_usr) Then
                 objInfo.Anexos_usr = Me.Anexos_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.Anexos_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.Email_usr) Then
                 objInfo.Email_usr = Me.Email_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.Email_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.CodPes_usr) Then
                 objInfo.CodPes_usr = Me.CodPes_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.CodPes_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.RepresentaGrupo_usr) Then
                 objInfo.RepresentaGrupo_usr = Me.RepresentaGrupo_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.RepresentaGrupo_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.LoginSiteuau_usr) Then
                 objInfo.LoginSiteuau_usr = Me.LoginSiteuau_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.LoginSiteuau_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.SenhaSiteuau_usr) Then
                 objInfo.SenhaSiteuau_usr = Me.SenhaSiteuau_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.SenhaSiteuau_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.DataCad_usr) Then
                 objInfo.DataCad_usr = Me.DataCad_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.DataCad_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.DataAlt_usr) Then
                 objInfo.DataAlt_usr = Me.DataAlt_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.DataAlt_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.UsrCad_Usr) Then
                 objInfo.UsrCad_Usr = Me.UsrCad_Usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.UsrCad_Usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.UsrAlt_Usr) Then
                 objInfo.UsrAlt_Usr = Me.UsrAlt_Usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.UsrAlt_Usr)
             End If
             ' The two Boolean columns are read without a null test, matching how AddNew writes
             ' them.
@@ -3321,13 +3293,9 @@ Public MustInherit Class _Usuarios
             objInfo.RepresentaDepartamento_usr = Me.RepresentaDepartamento_usr
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.DataloginUau_usr) Then
                 objInfo.DataloginUau_usr = Me.DataloginUau_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.DataloginUau_usr)
             End If
             If Not MyBase.IsColumnNull(_Usuarios.ColumnNames.UsuarioAD_usr) Then
                 objInfo.UsuarioAD_usr = Me.UsuarioAD_usr
-            Else
-                MyBase.SetColumnNull(_Usuarios.ColumnNames.UsuarioAD_usr)
             End If
 
         End If

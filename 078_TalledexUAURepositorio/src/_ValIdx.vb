@@ -1441,17 +1441,13 @@ Public MustInherit Class _ValIdx
 
             ' A null column leaves the matching Info field at its default. Its typed getter is
             ' never called on a null value.
-            If MyBase.IsColumnNull("Anexos_vi") Then
-                MyBase.SetColumnNull("Anexos_vi")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_vi") Then
                 Info.Anexos_vi = Me.Anexos_vi
             End If
 
             Info.DataCad_vi = Me.DataCad_vi
 
-            If MyBase.IsColumnNull("UsrCad_vi") Then
-                MyBase.SetColumnNull("UsrCad_vi")
-            Else
+            If Not MyBase.IsColumnNull("UsrCad_vi") Then
                 Info.UsrCad_vi = Me.UsrCad_vi
             End If
 

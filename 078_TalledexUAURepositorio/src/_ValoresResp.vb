@@ -1402,18 +1402,14 @@ Public Function GetInfoData() as ValoresRespInfo
            objValoresRespInfo.Num_ValResp = Num_ValResp
            objValoresRespInfo.NumForm_ValResp = NumForm_ValResp
            objValoresRespInfo.NumPerg_ValResp = NumPerg_ValResp
-           If Me.IsColumnNull("Resp_ValResp") = True Then
-               Me.SetColumnNull("Resp_ValResp")
-           Else
+           If Not Me.IsColumnNull("Resp_ValResp") Then
                objValoresRespInfo.Resp_ValResp = Resp_ValResp
            End If
            objValoresRespInfo.ComObs_ValResp = ComObs_ValResp
            objValoresRespInfo.Ordem_ValResp = Ordem_ValResp
            objValoresRespInfo.ObsObrigatorio_ValResp = ObsObrigatorio_ValResp
            objValoresRespInfo.Peso_ValResp = Peso_ValResp
-           If Me.IsColumnNull("Anexos_ValResp") = True Then
-               Me.SetColumnNull("Anexos_ValResp")
-           Else
+           If Not Me.IsColumnNull("Anexos_ValResp") Then
                objValoresRespInfo.Anexos_ValResp = Anexos_ValResp
            End If
        End If

@@ -793,13 +793,13 @@ Public MustInherit Class _VelocidadeVenda
             objVelocidadeVendaInfo.DataCad_VV = Me.DataCad_VV
             ' For the five nullable columns a null is not copied, so the info keeps its own
             ' default value for that field.
-            If Me.IsColumnNull("UsrAlt_VV") Then Me.SetColumnNull("UsrAlt_VV") Else objVelocidadeVendaInfo.UsrAlt_VV = Me.UsrAlt_VV
-            If Me.IsColumnNull("DataAlt_VV") Then Me.SetColumnNull("DataAlt_VV") Else objVelocidadeVendaInfo.DataAlt_VV = Me.DataAlt_VV
+            If Not Me.IsColumnNull("UsrAlt_VV") Then objVelocidadeVendaInfo.UsrAlt_VV = Me.UsrAlt_VV
+            If Not Me.IsColumnNull("DataAlt_VV") Then objVelocidadeVendaInfo.DataAlt_VV = Me.DataAlt_VV
             objVelocidadeVendaInfo.Valor_VV = Me.Valor_VV
             objVelocidadeVendaInfo.Percentual_VV = Me.Percentual_VV
-            If Me.IsColumnNull("QtdePerFisica_VV") Then Me.SetColumnNull("QtdePerFisica_VV") Else objVelocidadeVendaInfo.QtdePerFisica_VV = Me.QtdePerFisica_VV
-            If Me.IsColumnNull("ValorPerFisica_VV") Then Me.SetColumnNull("ValorPerFisica_VV") Else objVelocidadeVendaInfo.ValorPerFisica_VV = Me.ValorPerFisica_VV
-            If Me.IsColumnNull("PercPemFisica_VV") Then Me.SetColumnNull("PercPemFisica_VV") Else objVelocidadeVendaInfo.PercPemFisica_VV = Me.PercPemFisica_VV
+            If Not Me.IsColumnNull("QtdePerFisica_VV") Then objVelocidadeVendaInfo.QtdePerFisica_VV = Me.QtdePerFisica_VV
+            If Not Me.IsColumnNull("ValorPerFisica_VV") Then objVelocidadeVendaInfo.ValorPerFisica_VV = Me.ValorPerFisica_VV
+            If Not Me.IsColumnNull("PercPemFisica_VV") Then objVelocidadeVendaInfo.PercPemFisica_VV = Me.PercPemFisica_VV
         End If
         Return objVelocidadeVendaInfo
     End Function

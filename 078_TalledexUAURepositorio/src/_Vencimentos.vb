@@ -1477,14 +1477,10 @@ Public MustInherit Class _Vencimentos
 			objVencimentosInfo.Parcela_Vcto = Me.Parcela_Vcto				
 			objVencimentosInfo.NumVencimento_Vcto = Me.NumVencimento_Vcto				
 			' A null Data_Vcto or Quem_Vcto is left unset on the returned object.
-			If MyBase.IsColumnNull(ColumnNames.Data_Vcto) Then
-				MyBase.SetColumnNull(ColumnNames.Data_Vcto)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Data_Vcto) Then
 				objVencimentosInfo.Data_Vcto = Me.Data_Vcto				
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Quem_Vcto) Then
-				MyBase.SetColumnNull(ColumnNames.Quem_Vcto)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Quem_Vcto) Then
 				objVencimentosInfo.Quem_Vcto = Me.Quem_Vcto				
 			End If
 		

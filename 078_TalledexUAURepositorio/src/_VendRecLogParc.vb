@@ -2021,72 +2021,46 @@ Private _aggregateClause As AggregateClause = Nothing
             info.NumParam_Vrl = Me.NumParam_Vrl
             ' A null column is not copied, so the matching info field keeps the value a new
             ' VendRecLogParcInfo starts with.
-            If MyBase.IsColumnNull("Tipo_Vrl") Then
-                MyBase.SetColumnNull("Tipo_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("Tipo_Vrl") Then
                 info.Tipo_Vrl = Me.Tipo_Vrl
             End If
-            If MyBase.IsColumnNull("NumParc_Vrl") Then
-                MyBase.SetColumnNull("NumParc_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("NumParc_Vrl") Then
                 info.NumParc_Vrl = Me.NumParc_Vrl
             End If
-            If MyBase.IsColumnNull("Valor_Vrl") Then
-                MyBase.SetColumnNull("Valor_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("Valor_Vrl") Then
                 info.Valor_Vrl = Me.Valor_Vrl
             End If
-            If MyBase.IsColumnNull("Juros_Vrl") Then
-                MyBase.SetColumnNull("Juros_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("Juros_Vrl") Then
                 info.Juros_Vrl = Me.Juros_Vrl
             End If
-            If MyBase.IsColumnNull("Como_Vrl") Then
-                MyBase.SetColumnNull("Como_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("Como_Vrl") Then
                 info.Como_Vrl = Me.Como_Vrl
             End If
-            If MyBase.IsColumnNull("IdxReaj_Vrl") Then
-                MyBase.SetColumnNull("IdxReaj_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("IdxReaj_Vrl") Then
                 info.IdxReaj_Vrl = Me.IdxReaj_Vrl
             End If
-            If MyBase.IsColumnNull("Amort_Vrl") Then
-                MyBase.SetColumnNull("Amort_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("Amort_Vrl") Then
                 info.Amort_Vrl = Me.Amort_Vrl
             End If
-            If MyBase.IsColumnNull("BeginEnd_Vrl") Then
-                MyBase.SetColumnNull("BeginEnd_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("BeginEnd_Vrl") Then
                 info.BeginEnd_Vrl = Me.BeginEnd_Vrl
             End If
-            If MyBase.IsColumnNull("DtParc_Vrl") Then
-                MyBase.SetColumnNull("DtParc_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("DtParc_Vrl") Then
                 info.DtParc_Vrl = Me.DtParc_Vrl
             End If
-            If MyBase.IsColumnNull("DtJuros_Vrl") Then
-                MyBase.SetColumnNull("DtJuros_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("DtJuros_Vrl") Then
                 info.DtJuros_Vrl = Me.DtJuros_Vrl
             End If
-            If MyBase.IsColumnNull("DtReaj_Vrl") Then
-                MyBase.SetColumnNull("DtReaj_Vrl")
-            Else
+            If Not MyBase.IsColumnNull("DtReaj_Vrl") Then
                 info.DtReaj_Vrl = Me.DtReaj_Vrl
             End If
             ' This column and the four at the end are copied without a null check, unlike the
             ' optional columns around them.
             info.DtJurosComJuros_Vrl = Me.DtJurosComJuros_Vrl
-            If MyBase.IsColumnNull("DataSegJuros_vrl") Then
-                MyBase.SetColumnNull("DataSegJuros_vrl")
-            Else
+            If Not MyBase.IsColumnNull("DataSegJuros_vrl") Then
                 info.DataSegJuros_vrl = Me.DataSegJuros_vrl
             End If
-            If MyBase.IsColumnNull("PorcSegJuros_vrl") Then
-                MyBase.SetColumnNull("PorcSegJuros_vrl")
-            Else
+            If Not MyBase.IsColumnNull("PorcSegJuros_vrl") Then
                 info.PorcSegJuros_vrl = Me.PorcSegJuros_vrl
             End If
             info.CarenciaAtraso_vrl = Me.CarenciaAtraso_vrl

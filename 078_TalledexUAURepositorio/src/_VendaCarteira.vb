@@ -3929,9 +3929,7 @@ Public MustInherit Class _VendaCarteira
 			objVendaCarteiraInfo.Id_vc = Me.Id_vc
 			
 			' A NULL column is skipped, so the record keeps its default value for it.
-			If MyBase.IsColumnNull("Anexos_vc") Then
-				MyBase.SetColumnNull("Anexos_vc")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_vc") Then
 				objVendaCarteiraInfo.Anexos_vc = Me.Anexos_vc
 			End If
 			
@@ -3959,33 +3957,23 @@ Public MustInherit Class _VendaCarteira
 			
 			objVendaCarteiraInfo.DataCad_vc = Me.DataCad_vc
 			
-			If MyBase.IsColumnNull("UsrAprov_vc") Then
-				MyBase.SetColumnNull("UsrAprov_vc")
-			Else
+			If Not MyBase.IsColumnNull("UsrAprov_vc") Then
 				objVendaCarteiraInfo.UsrAprov_vc = Me.UsrAprov_vc
 			End If
 			
-			If MyBase.IsColumnNull("DataAprov_vc") Then
-				MyBase.SetColumnNull("DataAprov_vc")
-			Else
+			If Not MyBase.IsColumnNull("DataAprov_vc") Then
 				objVendaCarteiraInfo.DataAprov_vc = Me.DataAprov_vc
 			End If
 			
-			If MyBase.IsColumnNull("UsrDesaprov_vc") Then
-				MyBase.SetColumnNull("UsrDesaprov_vc")
-			Else
+			If Not MyBase.IsColumnNull("UsrDesaprov_vc") Then
 				objVendaCarteiraInfo.UsrDesaprov_vc = Me.UsrDesaprov_vc
 			End If
 			
-			If MyBase.IsColumnNull("DataDesaprov_vc") Then
-				MyBase.SetColumnNull("DataDesaprov_vc")
-			Else
+			If Not MyBase.IsColumnNull("DataDesaprov_vc") Then
 				objVendaCarteiraInfo.DataDesaprov_vc = Me.DataDesaprov_vc
 			End If
 			
-			If MyBase.IsColumnNull("IdHistorico_vc") Then
-				MyBase.SetColumnNull("IdHistorico_vc")
-			Else
+			If Not MyBase.IsColumnNull("IdHistorico_vc") Then
 				objVendaCarteiraInfo.IdHistorico_vc = Me.IdHistorico_vc
 			End If
 			
@@ -4001,17 +3989,13 @@ Public MustInherit Class _VendaCarteira
 			
 			objVendaCarteiraInfo.Valor_vc = Me.Valor_vc
 			
-			If MyBase.IsColumnNull("Produto_vc") Then
-				MyBase.SetColumnNull("Produto_vc")
-			Else
+			If Not MyBase.IsColumnNull("Produto_vc") Then
 				objVendaCarteiraInfo.Produto_vc = Me.Produto_vc
 			End If
 			
 			objVendaCarteiraInfo.PermitirReneg_vc = Me.PermitirReneg_vc
 			
-			If MyBase.IsColumnNull("IdCrgc_vc") Then
-				MyBase.SetColumnNull("IdCrgc_vc")
-			Else
+			If Not MyBase.IsColumnNull("IdCrgc_vc") Then
 				objVendaCarteiraInfo.IdCrgc_vc = Me.IdCrgc_vc
 			End If
 			

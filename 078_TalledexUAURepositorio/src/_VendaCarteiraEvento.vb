@@ -1684,25 +1684,17 @@ MustInherit Public Class _VendaCarteiraEvento
             objVendaCarteiraEventoInfo.TipoRegistro_vce = Me.TipoRegistro_vce
             objVendaCarteiraEventoInfo.DataGeracao_vce = Me.DataGeracao_vce
             objVendaCarteiraEventoInfo.UsuarioGeracao_vce = Me.UsuarioGeracao_vce
-            If MyBase.IsColumnNull("DataRetorno_vce") = True Then
-                Me.SetColumnNull("DataRetorno_vce")
-            Else
+            If Not MyBase.IsColumnNull("DataRetorno_vce") Then
                 objVendaCarteiraEventoInfo.DataRetorno_vce = Me.DataRetorno_vce
             End If
-            If MyBase.IsColumnNull("UsuarioProcessamentoRetorno_vce") = True Then
-                Me.SetColumnNull("UsuarioProcessamentoRetorno_vce")
-            Else
+            If Not MyBase.IsColumnNull("UsuarioProcessamentoRetorno_vce") Then
                 objVendaCarteiraEventoInfo.UsuarioProcessamentoRetorno_vce = Me.UsuarioProcessamentoRetorno_vce
             End If
             objVendaCarteiraEventoInfo.ArquivoRemessa_vce = Me.ArquivoRemessa_vce
-            If MyBase.IsColumnNull("ArquivoRetorno_vce") = True Then
-                Me.SetColumnNull("ArquivoRetorno_vce")
-            Else
+            If Not MyBase.IsColumnNull("ArquivoRetorno_vce") Then
                 objVendaCarteiraEventoInfo.ArquivoRetorno_vce = Me.ArquivoRetorno_vce
             End If
-            If MyBase.IsColumnNull("StatusProcessamento_vce") = True Then
-                Me.SetColumnNull("StatusProcessamento_vce")
-            Else
+            If Not MyBase.IsColumnNull("StatusProcessamento_vce") Then
                 objVendaCarteiraEventoInfo.StatusProcessamento_vce = Me.StatusProcessamento_vce
             End If
             objVendaCarteiraEventoInfo.Idvc_vce = Me.Idvc_vce

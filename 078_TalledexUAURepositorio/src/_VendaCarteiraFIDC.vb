@@ -2525,15 +2525,11 @@ Public Overridable Property s_PercentualJuros_vcf As String
 
 			' TipoJuros_vcf and PercentualJuros_vcf are copied only when not null, so a null
 			' column leaves the transfer object's field at its default.
-			If Me.IsColumnNull(ColumnNames.TipoJuros_vcf) Then
-				Me.SetColumnNull(ColumnNames.TipoJuros_vcf)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.TipoJuros_vcf) Then
 				objVendaCarteiraFIDCInfo.TipoJuros_vcf = Me.TipoJuros_vcf
 			End If
 
-			If Me.IsColumnNull(ColumnNames.PercentualJuros_vcf) Then
-				Me.SetColumnNull(ColumnNames.PercentualJuros_vcf)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PercentualJuros_vcf) Then
 				objVendaCarteiraFIDCInfo.PercentualJuros_vcf = Me.PercentualJuros_vcf
 			End If
 

@@ -173,9 +173,7 @@ Partial Public Class _VendaCarteiraObra
                 .Obra_vco = Me.Obra_vco
                 ' When the column is null, PadraoCobranca_vco on the returned object is left
                 ' unset.
-                If Me.IsColumnNull("PadraoCobranca_vco") = True Then
-                    Me.SetColumnNull("PadraoCobranca_vco")
-                Else
+                If Not Me.IsColumnNull("PadraoCobranca_vco") Then
                     .PadraoCobranca_vco = Me.PadraoCobranca_vco
                 End If
                 .UsrCad_vco = Me.UsrCad_vco

@@ -2698,9 +2698,7 @@ Public MustInherit Class _VendaCarteiraProcPag
 			vendaCarteiraProcPagInfo.Obra_vcproc = Me.Obra_vcproc
 			' When a nullable column is null, the matching info property is not assigned and keeps
 			' its default.
-			If (IsColumnNull("NumProc_vcproc")) Then
-				MyBase.SetColumnNull("NumProc_vcproc")
-			Else
+			If Not IsColumnNull("NumProc_vcproc") Then
 				vendaCarteiraProcPagInfo.NumProc_vcproc = Me.NumProc_vcproc
 			End If
 			vendaCarteiraProcPagInfo.InsumoPlanejado_vcproc = Me.InsumoPlanejado_vcproc
@@ -2712,19 +2710,13 @@ Public MustInherit Class _VendaCarteiraProcPag
 			vendaCarteiraProcPagInfo.Descricao_vcproc = Me.Descricao_vcproc
 			vendaCarteiraProcPagInfo.UsrCad_vcproc = Me.UsrCad_vcproc
 			vendaCarteiraProcPagInfo.DataCad_vcproc = Me.DataCad_vcproc
-			If (IsColumnNull("CodForn_vcproc")) Then
-				MyBase.SetColumnNull("CodForn_vcproc")
-			Else
+			If Not IsColumnNull("CodForn_vcproc") Then
 				vendaCarteiraProcPagInfo.CodForn_vcproc = Me.CodForn_vcproc
 			End If
-			If (IsColumnNull("Valor_vcproc")) Then
-				MyBase.SetColumnNull("Valor_vcproc")
-			Else
+			If Not IsColumnNull("Valor_vcproc") Then
 				vendaCarteiraProcPagInfo.Valor_vcproc = Me.Valor_vcproc
 			End If
-			If (IsColumnNull("DataProcPag_vcproc")) Then
-				MyBase.SetColumnNull("DataProcPag_vcproc")
-			Else
+			If Not IsColumnNull("DataProcPag_vcproc") Then
 				vendaCarteiraProcPagInfo.DataProcPag_vcproc = Me.DataProcPag_vcproc
 			End If
 		End If

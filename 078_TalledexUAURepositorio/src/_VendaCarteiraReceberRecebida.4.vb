@@ -294,137 +294,89 @@ Partial Public MustInherit Class _VendaCarteiraReceberRecebida
             ' When the row column is null the info property is not assigned, so it keeps the
             ' default of a freshly created object. Callers should test IsColumnNull on the
             ' info object rather than read the value.
-            If IsColumnNull("DataEstorno_vcr") Then
-                SetColumnNull("DataEstorno_vcr")
-            Else
+            If Not IsColumnNull("DataEstorno_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.DataEstorno_vcr = DataEstorno_vcr
             End If
-            If IsColumnNull("Cap_vcr") Then
-                SetColumnNull("Cap_vcr")
-            Else
+            If Not IsColumnNull("Cap_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.Cap_vcr = Cap_vcr
             End If
-            If IsColumnNull("PadraoCobrancaOriginal_vcr") Then
-                SetColumnNull("PadraoCobrancaOriginal_vcr")
-            Else
+            If Not IsColumnNull("PadraoCobrancaOriginal_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.PadraoCobrancaOriginal_vcr = PadraoCobrancaOriginal_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.UsrCad_vcr = UsrCad_vcr
             objVendaCarteiraReceberRecebidaInfo.DataCad_vcr = DataCad_vcr
-            If IsColumnNull("UsrExclusao_vcr") Then
-                SetColumnNull("UsrExclusao_vcr")
-            Else
+            If Not IsColumnNull("UsrExclusao_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.UsrExclusao_vcr = UsrExclusao_vcr
             End If
-            If IsColumnNull("TipoExclusao_vcr") Then
-                SetColumnNull("TipoExclusao_vcr")
-            Else
+            If Not IsColumnNull("TipoExclusao_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.TipoExclusao_vcr = TipoExclusao_vcr
             End If
-            If IsColumnNull("Valor_vcr") Then
-                SetColumnNull("Valor_vcr")
-            Else
+            If Not IsColumnNull("Valor_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.Valor_vcr = Valor_vcr
             End If
             ' These columns are copied without a null test, so every row is expected to hold a
             ' value in them.
             objVendaCarteiraReceberRecebidaInfo.ValorPrincipalPrice_vcr = ValorPrincipalPrice_vcr
-            If IsColumnNull("CapJuros_vcr") Then
-                SetColumnNull("CapJuros_vcr")
-            Else
+            If Not IsColumnNull("CapJuros_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapJuros_vcr = CapJuros_vcr
             End If
-            If IsColumnNull("VlJurosParc_vcr") Then
-                SetColumnNull("VlJurosParc_vcr")
-            Else
+            If Not IsColumnNull("VlJurosParc_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.VlJurosParc_vcr = VlJurosParc_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.ValorJurosPrice_vcr = ValorJurosPrice_vcr
             objVendaCarteiraReceberRecebidaInfo.VlJurosParcEmb_vcr = VlJurosParcEmb_vcr
-            If IsColumnNull("CapCorrecao_vcr") Then
-                SetColumnNull("CapCorrecao_vcr")
-            Else
+            If Not IsColumnNull("CapCorrecao_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapCorrecao_vcr = CapCorrecao_vcr
             End If
-            If IsColumnNull("VlCorrecao_vcr") Then
-                SetColumnNull("VlCorrecao_vcr")
-            Else
+            If Not IsColumnNull("VlCorrecao_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.VlCorrecao_vcr = VlCorrecao_vcr
             End If
-            If IsColumnNull("VlCorrecaoEmb_vcr") Then
-                SetColumnNull("VlCorrecaoEmb_vcr")
-            Else
+            If Not IsColumnNull("VlCorrecaoEmb_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.VlCorrecaoEmb_vcr = VlCorrecaoEmb_vcr
             End If
-            If IsColumnNull("CapMulta_vcr") Then
-                SetColumnNull("CapMulta_vcr")
-            Else
+            If Not IsColumnNull("CapMulta_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapMulta_vcr = CapMulta_vcr
             End If
-            If IsColumnNull("VlMulta_vcr") Then
-                SetColumnNull("VlMulta_vcr")
-            Else
+            If Not IsColumnNull("VlMulta_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.VlMulta_vcr = VlMulta_vcr
             End If
-            If IsColumnNull("CapJurosAtr_vcr") Then
-                SetColumnNull("CapJurosAtr_vcr")
-            Else
+            If Not IsColumnNull("CapJurosAtr_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapJurosAtr_vcr = CapJurosAtr_vcr
             End If
-            If IsColumnNull("VlJuros_vcr") Then
-                SetColumnNull("VlJuros_vcr")
-            Else
+            If Not IsColumnNull("VlJuros_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.VlJuros_vcr = VlJuros_vcr
             End If
-            If IsColumnNull("CapCorrecaoAtr_vcr") Then
-                SetColumnNull("CapCorrecaoAtr_vcr")
-            Else
+            If Not IsColumnNull("CapCorrecaoAtr_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapCorrecaoAtr_vcr = CapCorrecaoAtr_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.VlCorrecaoAtr_vcr = VlCorrecaoAtr_vcr
-            If IsColumnNull("CapDescontoAntec_vcr") Then
-                SetColumnNull("CapDescontoAntec_vcr")
-            Else
+            If Not IsColumnNull("CapDescontoAntec_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapDescontoAntec_vcr = CapDescontoAntec_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.VlrDescAdiant_vcr = VlrDescAdiant_vcr
-            If IsColumnNull("CapTaxaBol_vcr") Then
-                SetColumnNull("CapTaxaBol_vcr")
-            Else
+            If Not IsColumnNull("CapTaxaBol_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapTaxaBol_vcr = CapTaxaBol_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.VlTaxaBol_vcr = VlTaxaBol_vcr
-            If IsColumnNull("CapDescontoCusta_vcr") Then
-                SetColumnNull("CapDescontoCusta_vcr")
-            Else
+            If Not IsColumnNull("CapDescontoCusta_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapDescontoCusta_vcr = CapDescontoCusta_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.ValDescontoCusta_vcr = ValDescontoCusta_vcr
             objVendaCarteiraReceberRecebidaInfo.ValDescontoImposto_vcr = ValDescontoImposto_vcr
-            If IsColumnNull("CapRepasse_vcr") Then
-                SetColumnNull("CapRepasse_vcr")
-            Else
+            If Not IsColumnNull("CapRepasse_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapRepasse_vcr = CapRepasse_vcr
             End If
-            If IsColumnNull("CapAcrescimo_vcr") Then
-                SetColumnNull("CapAcrescimo_vcr")
-            Else
+            If Not IsColumnNull("CapAcrescimo_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapAcrescimo_vcr = CapAcrescimo_vcr
             End If
-            If IsColumnNull("CapDesconto_vcr") Then
-                SetColumnNull("CapDesconto_vcr")
-            Else
+            If Not IsColumnNull("CapDesconto_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapDesconto_vcr = CapDesconto_vcr
             End If
-            If IsColumnNull("CapDescontoCondicional_vcr") Then
-                SetColumnNull("CapDescontoCondicional_vcr")
-            Else
+            If Not IsColumnNull("CapDescontoCondicional_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.CapDescontoCondicional_vcr = CapDescontoCondicional_vcr
             End If
             objVendaCarteiraReceberRecebidaInfo.Data_vcr = Data_vcr
-            If IsColumnNull("StatusEnvioParcelaFidc_vcr") Then
-                SetColumnNull("StatusEnvioParcelaFidc_vcr")
-            Else
+            If Not IsColumnNull("StatusEnvioParcelaFidc_vcr") Then
                 objVendaCarteiraReceberRecebidaInfo.StatusEnvioParcelaFidc_vcr = StatusEnvioParcelaFidc_vcr
             End If
         End If

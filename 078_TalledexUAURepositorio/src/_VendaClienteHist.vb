@@ -811,9 +811,7 @@ Public MustInherit Class _VendaClienteHist
 			info.NumVhist_vch = Me.NumVhist_vch
 			info.CodPes_vch = Me.CodPes_vch
 			info.Tipo_vch = Me.Tipo_vch
-			If Me.IsColumnNull(ColumnNames.PorcTitular_vch) Then
-				Me.SetColumnNull(ColumnNames.PorcTitular_vch)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.PorcTitular_vch) Then
 				info.PorcTitular_vch = Me.PorcTitular_vch
 			End If
 			info.EmiteBoleto_vch = Me.EmiteBoleto_vch

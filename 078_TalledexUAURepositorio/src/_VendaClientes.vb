@@ -1419,9 +1419,7 @@ Public MustInherit Class _VendaClientes
 			obj.Obra_CVen = Me.Obra_CVen
 			obj.Cliente_CVen = Me.Cliente_CVen
 			obj.Tipo_Cven = Me.Tipo_Cven
-			If Me.IsColumnNull(VendaClientes.ColumnNames.PorcTitular_Cven) Then
-				Me.SetColumnNull(VendaClientes.ColumnNames.PorcTitular_Cven)
-			Else
+			If Not Me.IsColumnNull(VendaClientes.ColumnNames.PorcTitular_Cven) Then
 				obj.PorcTitular_Cven = Me.PorcTitular_Cven
 			End If
 			obj.EmiteBoleto_CVen = Me.EmiteBoleto_CVen

@@ -2233,8 +2233,6 @@ Public MustInherit Class _VendaDescontoImposto
 		' being read.
 		If Not MyBase.IsColumnNull("CodDescCon_vdi") Then
 		objInfo.CodDescCon_vdi = Me.CodDescCon_vdi
-		Else
-			MyBase.SetColumnNull("CodDescCon_vdi")
 		End If 
 		objInfo.CAP_vdi = Me.CAP_vdi
 		objInfo.ValBase_vdi = Me.ValBase_vdi
@@ -2242,8 +2240,6 @@ Public MustInherit Class _VendaDescontoImposto
 		objInfo.ValImposto_vdi = Me.ValImposto_vdi
 		If Not MyBase.IsColumnNull("HistLanc_vdi") Then
 		objInfo.HistLanc_vdi = Me.HistLanc_vdi
-		Else
-			MyBase.SetColumnNull("HistLanc_vdi")
 		End If 
 		objInfo.Num_vdi = Me.Num_vdi
 		objInfo.TipoImposto_vdi = Me.TipoImposto_vdi						

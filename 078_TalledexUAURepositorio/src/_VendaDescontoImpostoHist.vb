@@ -2128,18 +2128,14 @@ Public MustInherit Class _VendaDescontoImpostoHist
             objVendaDescontoImpostoHistInfo.NumVhist_vdih = Me.NumVhist_vdih
             ' A NULL CodDescCon_vdih is not read through the typed getter. The info keeps its
             ' default value for this field. The same applies to HistLanc_vdih below.
-            If Me.IsColumnNull("CodDescCon_vdih") Then
-                Me.SetColumnNull("CodDescCon_vdih")
-            Else
+            If Not Me.IsColumnNull("CodDescCon_vdih") Then
                 objVendaDescontoImpostoHistInfo.CodDescCon_vdih = Me.CodDescCon_vdih
             End If
             objVendaDescontoImpostoHistInfo.ValBase_vdih = Me.ValBase_vdih
             objVendaDescontoImpostoHistInfo.PorcImposto_vdih = Me.PorcImposto_vdih
             objVendaDescontoImpostoHistInfo.ValImposto_vdih = Me.ValImposto_vdih
             objVendaDescontoImpostoHistInfo.CAP_vdih = Me.CAP_vdih
-            If Me.IsColumnNull("HistLanc_vdih") Then
-                Me.SetColumnNull("HistLanc_vdih")
-            Else
+            If Not Me.IsColumnNull("HistLanc_vdih") Then
                 objVendaDescontoImpostoHistInfo.HistLanc_vdih = Me.HistLanc_vdih
             End If
             objVendaDescontoImpostoHistInfo.Num_vdih = Me.Num_vdih

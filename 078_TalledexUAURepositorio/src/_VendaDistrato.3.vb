@@ -379,45 +379,31 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 			' Nullable columns are copied only when the current row holds a value. On a null
 			' column the info property keeps its default, so callers must not read that default as
 			' stored data.
-			If MyBase.IsColumnNull("DataAprov_vdd") Then
-				MyBase.SetColumnNull("DataAprov_vdd")
-			Else
+			If Not MyBase.IsColumnNull("DataAprov_vdd") Then
 				objVendaDistratoInfo.DataAprov_vdd = DataAprov_vdd
 			End If
-			If MyBase.IsColumnNull("UsrAprov_vdd") Then
-				MyBase.SetColumnNull("UsrAprov_vdd")
-			Else
+			If Not MyBase.IsColumnNull("UsrAprov_vdd") Then
 				objVendaDistratoInfo.UsrAprov_vdd = UsrAprov_vdd
 			End If
 			objVendaDistratoInfo.StatusAprov_vdd = StatusAprov_vdd
-			If MyBase.IsColumnNull("EmpresaProc_vdd") Then
-				MyBase.SetColumnNull("EmpresaProc_vdd")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaProc_vdd") Then
 				objVendaDistratoInfo.EmpresaProc_vdd = EmpresaProc_vdd
 			End If
-			If MyBase.IsColumnNull("ObraProc_vdd") Then
-				MyBase.SetColumnNull("ObraProc_vdd")
-			Else
+			If Not MyBase.IsColumnNull("ObraProc_vdd") Then
 				objVendaDistratoInfo.ObraProc_vdd = ObraProc_vdd
 			End If
-			If MyBase.IsColumnNull("NumProc_vdd") Then
-				MyBase.SetColumnNull("NumProc_vdd")
-			Else
+			If Not MyBase.IsColumnNull("NumProc_vdd") Then
 				objVendaDistratoInfo.NumProc_vdd = NumProc_vdd
 			End If
 			objVendaDistratoInfo.CorrigirProd_vdd = CorrigirProd_vdd
 			objVendaDistratoInfo.ComPlanoIdxProd_vdd = ComPlanoIdxProd_vdd
-			If MyBase.IsColumnNull("CodIdxProd_vdd") Then
-				MyBase.SetColumnNull("CodIdxProd_vdd")
-			Else
+			If Not MyBase.IsColumnNull("CodIdxProd_vdd") Then
 				objVendaDistratoInfo.CodIdxProd_vdd = CodIdxProd_vdd
 			End If
 			objVendaDistratoInfo.GrupoIdxProd_vdd = GrupoIdxProd_vdd
 			objVendaDistratoInfo.CorrigirParc_vdd = CorrigirParc_vdd
 			objVendaDistratoInfo.ComPlanoIdxParc_vdd = ComPlanoIdxParc_vdd
-			If MyBase.IsColumnNull("CodIdxParc_vdd") Then
-				MyBase.SetColumnNull("CodIdxParc_vdd")
-			Else
+			If Not MyBase.IsColumnNull("CodIdxParc_vdd") Then
 				objVendaDistratoInfo.CodIdxParc_vdd = CodIdxParc_vdd
 			End If
 			objVendaDistratoInfo.CorrigirCustaSeg_vdd = CorrigirCustaSeg_vdd
@@ -428,59 +414,37 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 			objVendaDistratoInfo.NumParcDev_vdd = NumParcDev_vdd
 			objVendaDistratoInfo.ValTotDistrato_vdd = ValTotDistrato_vdd
 			objVendaDistratoInfo.ValCessao_vdd = ValCessao_vdd
-			If MyBase.IsColumnNull("Anexos_vdd") Then
-				MyBase.SetColumnNull("Anexos_vdd")
-			Else
+			If Not MyBase.IsColumnNull("Anexos_vdd") Then
 				objVendaDistratoInfo.Anexos_vdd = Anexos_vdd
 			End If
-			If MyBase.IsColumnNull("DataVenc_vdd") Then
-				MyBase.SetColumnNull("DataVenc_vdd")
-			Else
+			If Not MyBase.IsColumnNull("DataVenc_vdd") Then
 				objVendaDistratoInfo.DataVenc_vdd = DataVenc_vdd
 			End If
-			If MyBase.IsColumnNull("FrequenciaDia_vdd") Then
-				MyBase.SetColumnNull("FrequenciaDia_vdd")
-			Else
+			If Not MyBase.IsColumnNull("FrequenciaDia_vdd") Then
 				objVendaDistratoInfo.FrequenciaDia_vdd = FrequenciaDia_vdd
 			End If
-			If MyBase.IsColumnNull("GerarProcPgto_vdd") Then
-				MyBase.SetColumnNull("GerarProcPgto_vdd")
-			Else
+			If Not MyBase.IsColumnNull("GerarProcPgto_vdd") Then
 				objVendaDistratoInfo.GerarProcPgto_vdd = GerarProcPgto_vdd
 			End If
-			If MyBase.IsColumnNull("TipoDistrato_vdd") Then
-				MyBase.SetColumnNull("TipoDistrato_vdd")
-			Else
+			If Not MyBase.IsColumnNull("TipoDistrato_vdd") Then
 				objVendaDistratoInfo.TipoDistrato_vdd = TipoDistrato_vdd
 			End If
-			If MyBase.IsColumnNull("DataAssinatura_vdd") Then
-				MyBase.SetColumnNull("DataAssinatura_vdd")
-			Else
+			If Not MyBase.IsColumnNull("DataAssinatura_vdd") Then
 				objVendaDistratoInfo.DataAssinatura_vdd = DataAssinatura_vdd
 			End If
-			If MyBase.IsColumnNull("CategDistrato_vdd") Then
-				MyBase.SetColumnNull("CategDistrato_vdd")
-			Else
+			If Not MyBase.IsColumnNull("CategDistrato_vdd") Then
 				objVendaDistratoInfo.CategDistrato_vdd = CategDistrato_vdd
 			End If
-			If MyBase.IsColumnNull("PermitirGerarProcDistNaoAprov_vdd") Then
-				MyBase.SetColumnNull("PermitirGerarProcDistNaoAprov_vdd")
-			Else
+			If Not MyBase.IsColumnNull("PermitirGerarProcDistNaoAprov_vdd") Then
 				objVendaDistratoInfo.PermitirGerarProcDistNaoAprov_vdd = PermitirGerarProcDistNaoAprov_vdd
 			End If
-			If MyBase.IsColumnNull("EmpresaBanco_vdd") Then
-				MyBase.SetColumnNull("EmpresaBanco_vdd")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaBanco_vdd") Then
 				objVendaDistratoInfo.EmpresaBanco_vdd = EmpresaBanco_vdd
 			End If
-			If MyBase.IsColumnNull("NumeroBanco_vdd") Then
-				MyBase.SetColumnNull("NumeroBanco_vdd")
-			Else
+			If Not MyBase.IsColumnNull("NumeroBanco_vdd") Then
 				objVendaDistratoInfo.NumeroBanco_vdd = NumeroBanco_vdd
 			End If
-			If MyBase.IsColumnNull("ContaBanco_vdd") Then
-				MyBase.SetColumnNull("ContaBanco_vdd")
-			Else
+			If Not MyBase.IsColumnNull("ContaBanco_vdd") Then
 				objVendaDistratoInfo.ContaBanco_vdd = ContaBanco_vdd
 			End If
 			objVendaDistratoInfo.Num_vdd = Num_vdd

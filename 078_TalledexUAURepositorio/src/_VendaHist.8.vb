@@ -31,23 +31,22 @@ Partial Public MustInherit Class _VendaHist
 			myInfoData.TipoMnt_vhist = Me.TipoMnt_vhist
 			' From here on, a null column is never read through its typed property. The matching
 			' field of myInfoData is left unassigned and keeps the value VendaHistInfo gave it at
-			' construction. SetColumnNull is called on this entity (Me), not on myInfoData, so the
-			' returned object is untouched in the null case.
-			If Me.IsColumnNull("NumNovaVend_vhist") Then Me.SetColumnNull("NumNovaVend_vhist") Else myInfoData.NumNovaVend_vhist = Me.NumNovaVend_vhist
-			If Me.IsColumnNull("Juros_vhist") Then Me.SetColumnNull("Juros_vhist") Else myInfoData.Juros_vhist = Me.Juros_vhist
-			If Me.IsColumnNull("Multa_vhist") Then Me.SetColumnNull("Multa_vhist") Else myInfoData.Multa_vhist = Me.Multa_vhist
+			' construction.
+			If Not Me.IsColumnNull("NumNovaVend_vhist") Then myInfoData.NumNovaVend_vhist = Me.NumNovaVend_vhist
+			If Not Me.IsColumnNull("Juros_vhist") Then myInfoData.Juros_vhist = Me.Juros_vhist
+			If Not Me.IsColumnNull("Multa_vhist") Then myInfoData.Multa_vhist = Me.Multa_vhist
 			' This line has no null test, unlike its neighbours, so a null in this column reaches
 			' the typed property directly.
 			myInfoData.CarenciaAtraso_vhist = Me.CarenciaAtraso_vhist
 			myInfoData.RetroagirIdx_vhist = Me.RetroagirIdx_vhist
-			If Me.IsColumnNull("DataBaseResiduo_vhist") Then Me.SetColumnNull("DataBaseResiduo_vhist") Else myInfoData.DataBaseResiduo_vhist = Me.DataBaseResiduo_vhist
-			If Me.IsColumnNull("JurContrato_vhist") Then Me.SetColumnNull("JurContrato_vhist") Else myInfoData.JurContrato_vhist = Me.JurContrato_vhist
-			If Me.IsColumnNull("GerarResiduo_vhist") Then Me.SetColumnNull("GerarResiduo_vhist") Else myInfoData.GerarResiduo_vhist = Me.GerarResiduo_vhist
-			If Me.IsColumnNull("ReajusteAnual_vhist") Then Me.SetColumnNull("ReajusteAnual_vhist") Else myInfoData.ReajusteAnual_vhist = Me.ReajusteAnual_vhist
+			If Not Me.IsColumnNull("DataBaseResiduo_vhist") Then myInfoData.DataBaseResiduo_vhist = Me.DataBaseResiduo_vhist
+			If Not Me.IsColumnNull("JurContrato_vhist") Then myInfoData.JurContrato_vhist = Me.JurContrato_vhist
+			If Not Me.IsColumnNull("GerarResiduo_vhist") Then myInfoData.GerarResiduo_vhist = Me.GerarResiduo_vhist
+			If Not Me.IsColumnNull("ReajusteAnual_vhist") Then myInfoData.ReajusteAnual_vhist = Me.ReajusteAnual_vhist
 			myInfoData.CorrecaoProRata_vhist = Me.CorrecaoProRata_vhist
 			myInfoData.CorrecaoAtr_vhist = Me.CorrecaoAtr_vhist
 			myInfoData.AniversarioContr_vhist = Me.AniversarioContr_vhist
-			If Me.IsColumnNull("PlanoIndexador_vhist") Then Me.SetColumnNull("PlanoIndexador_vhist") Else myInfoData.PlanoIndexador_vhist = Me.PlanoIndexador_vhist
+			If Not Me.IsColumnNull("PlanoIndexador_vhist") Then myInfoData.PlanoIndexador_vhist = Me.PlanoIndexador_vhist
 			myInfoData.CarenciaAtrasoCorrecao_vhist = Me.CarenciaAtrasoCorrecao_vhist
 			myInfoData.AntecipaCorrecao_vhist = Me.AntecipaCorrecao_vhist
 			myInfoData.CobrarJurosRecPosChave_vhist = Me.CobrarJurosRecPosChave_vhist
@@ -55,28 +54,28 @@ Partial Public MustInherit Class _VendaHist
 			myInfoData.ObraFiscal_vhist = Me.ObraFiscal_vhist
 			myInfoData.MultaFracionada_vhist = Me.MultaFracionada_vhist
 			myInfoData.AntecipaJurosLinear_vhist = Me.AntecipaJurosLinear_vhist
-			If Me.IsColumnNull("PeriodoMesReajuste_vhist") Then Me.SetColumnNull("PeriodoMesReajuste_vhist") Else myInfoData.PeriodoMesReajuste_vhist = Me.PeriodoMesReajuste_vhist
-			If Me.IsColumnNull("Contrato_vhist") Then Me.SetColumnNull("Contrato_vhist") Else myInfoData.Contrato_vhist = Me.Contrato_vhist
-			If Me.IsColumnNull("Vendedor_vhist") Then Me.SetColumnNull("Vendedor_vhist") Else myInfoData.Vendedor_vhist = Me.Vendedor_vhist
-			If Me.IsColumnNull("Cliente_vhist") Then Me.SetColumnNull("Cliente_vhist") Else myInfoData.Cliente_vhist = Me.Cliente_vhist
-			If Me.IsColumnNull("ValorTot_vhist") Then Me.SetColumnNull("ValorTot_vhist") Else myInfoData.ValorTot_vhist = Me.ValorTot_vhist
-			If Me.IsColumnNull("ValDesconto_vhist") Then Me.SetColumnNull("ValDesconto_vhist") Else myInfoData.ValDesconto_vhist = Me.ValDesconto_vhist
-			If Me.IsColumnNull("UsrCadVen_vhist") Then Me.SetColumnNull("UsrCadVen_vhist") Else myInfoData.UsrCadVen_vhist = Me.UsrCadVen_vhist
-			If Me.IsColumnNull("UsrStatus_vhist") Then Me.SetColumnNull("UsrStatus_vhist") Else myInfoData.UsrStatus_vhist = Me.UsrStatus_vhist
-			If Me.IsColumnNull("IntExt_vhist") Then Me.SetColumnNull("IntExt_vhist") Else myInfoData.IntExt_vhist = Me.IntExt_vhist
-			If Me.IsColumnNull("DataVen_vhist") Then Me.SetColumnNull("DataVen_vhist") Else myInfoData.DataVen_vhist = Me.DataVen_vhist
-			If Me.IsColumnNull("StatusVen_vhist") Then Me.SetColumnNull("StatusVen_vhist") Else myInfoData.StatusVen_vhist = Me.StatusVen_vhist
-			If Me.IsColumnNull("ValAcrescimo_vhist") Then Me.SetColumnNull("ValAcrescimo_vhist") Else myInfoData.ValAcrescimo_vhist = Me.ValAcrescimo_vhist
-			If Me.IsColumnNull("Adiantamento_vhist") Then Me.SetColumnNull("Adiantamento_vhist") Else myInfoData.Adiantamento_vhist = Me.Adiantamento_vhist
-			If Me.IsColumnNull("StatusEscritura_vhist") Then Me.SetColumnNull("StatusEscritura_vhist") Else myInfoData.StatusEscritura_vhist = Me.StatusEscritura_vhist
-			If Me.IsColumnNull("StatusCobranca_vhist") Then Me.SetColumnNull("StatusCobranca_vhist") Else myInfoData.StatusCobranca_vhist = Me.StatusCobranca_vhist
-			If Me.IsColumnNull("ValCorretagem_vhist") Then Me.SetColumnNull("ValCorretagem_vhist") Else myInfoData.ValCorretagem_vhist = Me.ValCorretagem_vhist
-			If Me.IsColumnNull("ValLiberarCorretor_vhist") Then Me.SetColumnNull("ValLiberarCorretor_vhist") Else myInfoData.ValLiberarCorretor_vhist = Me.ValLiberarCorretor_vhist
-			If Me.IsColumnNull("Anexos_vhist") Then Me.SetColumnNull("Anexos_vhist") Else myInfoData.Anexos_vhist = Me.Anexos_vhist
-			If Me.IsColumnNull("DataCessao_vhist") Then Me.SetColumnNull("DataCessao_vhist") Else myInfoData.DataCessao_vhist = Me.DataCessao_vhist
-			If Me.IsColumnNull("DataCancel_vhist") Then Me.SetColumnNull("DataCancel_vhist") Else myInfoData.DataCancel_vhist = Me.DataCancel_vhist
-			If Me.IsColumnNull("CodDvg_vhist") Then Me.SetColumnNull("CodDvg_vhist") Else myInfoData.CodDvg_vhist = Me.CodDvg_vhist
-			If Me.IsColumnNull("NumFin_vhist") Then Me.SetColumnNull("NumFin_vhist") Else myInfoData.NumFin_vhist = Me.NumFin_vhist
+			If Not Me.IsColumnNull("PeriodoMesReajuste_vhist") Then myInfoData.PeriodoMesReajuste_vhist = Me.PeriodoMesReajuste_vhist
+			If Not Me.IsColumnNull("Contrato_vhist") Then myInfoData.Contrato_vhist = Me.Contrato_vhist
+			If Not Me.IsColumnNull("Vendedor_vhist") Then myInfoData.Vendedor_vhist = Me.Vendedor_vhist
+			If Not Me.IsColumnNull("Cliente_vhist") Then myInfoData.Cliente_vhist = Me.Cliente_vhist
+			If Not Me.IsColumnNull("ValorTot_vhist") Then myInfoData.ValorTot_vhist = Me.ValorTot_vhist
+			If Not Me.IsColumnNull("ValDesconto_vhist") Then myInfoData.ValDesconto_vhist = Me.ValDesconto_vhist
+			If Not Me.IsColumnNull("UsrCadVen_vhist") Then myInfoData.UsrCadVen_vhist = Me.UsrCadVen_vhist
+			If Not Me.IsColumnNull("UsrStatus_vhist") Then myInfoData.UsrStatus_vhist = Me.UsrStatus_vhist
+			If Not Me.IsColumnNull("IntExt_vhist") Then myInfoData.IntExt_vhist = Me.IntExt_vhist
+			If Not Me.IsColumnNull("DataVen_vhist") Then myInfoData.DataVen_vhist = Me.DataVen_vhist
+			If Not Me.IsColumnNull("StatusVen_vhist") Then myInfoData.StatusVen_vhist = Me.StatusVen_vhist
+			If Not Me.IsColumnNull("ValAcrescimo_vhist") Then myInfoData.ValAcrescimo_vhist = Me.ValAcrescimo_vhist
+			If Not Me.IsColumnNull("Adiantamento_vhist") Then myInfoData.Adiantamento_vhist = Me.Adiantamento_vhist
+			If Not Me.IsColumnNull("StatusEscritura_vhist") Then myInfoData.StatusEscritura_vhist = Me.StatusEscritura_vhist
+			If Not Me.IsColumnNull("StatusCobranca_vhist") Then myInfoData.StatusCobranca_vhist = Me.StatusCobranca_vhist
+			If Not Me.IsColumnNull("ValCorretagem_vhist") Then myInfoData.ValCorretagem_vhist = Me.ValCorretagem_vhist
+			If Not Me.IsColumnNull("ValLiberarCorretor_vhist") Then myInfoData.ValLiberarCorretor_vhist = Me.ValLiberarCorretor_vhist
+			If Not Me.IsColumnNull("Anexos_vhist") Then myInfoData.Anexos_vhist = Me.Anexos_vhist
+			If Not Me.IsColumnNull("DataCessao_vhist") Then myInfoData.DataCessao_vhist = Me.DataCessao_vhist
+			If Not Me.IsColumnNull("DataCancel_vhist") Then myInfoData.DataCancel_vhist = Me.DataCancel_vhist
+			If Not Me.IsColumnNull("CodDvg_vhist") Then myInfoData.CodDvg_vhist = Me.CodDvg_vhist
+			If Not Me.IsColumnNull("NumFin_vhist") Then myInfoData.NumFin_vhist = Me.NumFin_vhist
 			' This block, up to ValProvisaoLongo, is copied without null tests.
 			myInfoData.CobrarTaxaBol_vhist = Me.CobrarTaxaBol_vhist
 			myInfoData.DataCadVen_vhist = Me.DataCadVen_vhist
@@ -85,33 +84,33 @@ Partial Public MustInherit Class _VendaHist
 			myInfoData.DiaRepasse_vhist = Me.DiaRepasse_vhist
 			myInfoData.ValProvisaoCurto_vhist = Me.ValProvisaoCurto_vhist
 			myInfoData.ValProvisaoLongo_vhist = Me.ValProvisaoLongo_vhist
-			If Me.IsColumnNull("CapProvisaoCurto_vhist") Then Me.SetColumnNull("CapProvisaoCurto_vhist") Else myInfoData.CapProvisaoCurto_vhist = Me.CapProvisaoCurto_vhist
-			If Me.IsColumnNull("CapProvisaoLongo_vhist") Then Me.SetColumnNull("CapProvisaoLongo_vhist") Else myInfoData.CapProvisaoLongo_vhist = Me.CapProvisaoLongo_vhist
-			If Me.IsColumnNull("DataIniContrato_vhist") Then Me.SetColumnNull("DataIniContrato_vhist") Else myInfoData.DataIniContrato_vhist = Me.DataIniContrato_vhist
-			If Me.IsColumnNull("DataFimContrato_vhist") Then Me.SetColumnNull("DataFimContrato_vhist") Else myInfoData.DataFimContrato_vhist = Me.DataFimContrato_vhist
+			If Not Me.IsColumnNull("CapProvisaoCurto_vhist") Then myInfoData.CapProvisaoCurto_vhist = Me.CapProvisaoCurto_vhist
+			If Not Me.IsColumnNull("CapProvisaoLongo_vhist") Then myInfoData.CapProvisaoLongo_vhist = Me.CapProvisaoLongo_vhist
+			If Not Me.IsColumnNull("DataIniContrato_vhist") Then myInfoData.DataIniContrato_vhist = Me.DataIniContrato_vhist
+			If Not Me.IsColumnNull("DataFimContrato_vhist") Then myInfoData.DataFimContrato_vhist = Me.DataFimContrato_vhist
 			myInfoData.TipoFianca_vhist = Me.TipoFianca_vhist
-			If Me.IsColumnNull("Txt1Fianca_vhist") Then Me.SetColumnNull("Txt1Fianca_vhist") Else myInfoData.Txt1Fianca_vhist = Me.Txt1Fianca_vhist
-			If Me.IsColumnNull("Txt2Fianca_vhist") Then Me.SetColumnNull("Txt2Fianca_vhist") Else myInfoData.Txt2Fianca_vhist = Me.Txt2Fianca_vhist
-			If Me.IsColumnNull("Txt3Fianca_vhist") Then Me.SetColumnNull("Txt3Fianca_vhist") Else myInfoData.Txt3Fianca_vhist = Me.Txt3Fianca_vhist
-			If Me.IsColumnNull("DataFianca_vhist") Then Me.SetColumnNull("DataFianca_vhist") Else myInfoData.DataFianca_vhist = Me.DataFianca_vhist
-			If Me.IsColumnNull("ValFianca_vhist") Then Me.SetColumnNull("ValFianca_vhist") Else myInfoData.ValFianca_vhist = Me.ValFianca_vhist
-			If Me.IsColumnNull("NomeSegIncendio_vhist") Then Me.SetColumnNull("NomeSegIncendio_vhist") Else myInfoData.NomeSegIncendio_vhist = Me.NomeSegIncendio_vhist
-			If Me.IsColumnNull("ApoliceSegIncendio_vhist") Then Me.SetColumnNull("ApoliceSegIncendio_vhist") Else myInfoData.ApoliceSegIncendio_vhist = Me.ApoliceSegIncendio_vhist
-			If Me.IsColumnNull("ValSegIncendio_vhist") Then Me.SetColumnNull("ValSegIncendio_vhist") Else myInfoData.ValSegIncendio_vhist = Me.ValSegIncendio_vhist
-			If Me.IsColumnNull("DataVencSegIncendio_vhist") Then Me.SetColumnNull("DataVencSegIncendio_vhist") Else myInfoData.DataVencSegIncendio_vhist = Me.DataVencSegIncendio_vhist
+			If Not Me.IsColumnNull("Txt1Fianca_vhist") Then myInfoData.Txt1Fianca_vhist = Me.Txt1Fianca_vhist
+			If Not Me.IsColumnNull("Txt2Fianca_vhist") Then myInfoData.Txt2Fianca_vhist = Me.Txt2Fianca_vhist
+			If Not Me.IsColumnNull("Txt3Fianca_vhist") Then myInfoData.Txt3Fianca_vhist = Me.Txt3Fianca_vhist
+			If Not Me.IsColumnNull("DataFianca_vhist") Then myInfoData.DataFianca_vhist = Me.DataFianca_vhist
+			If Not Me.IsColumnNull("ValFianca_vhist") Then myInfoData.ValFianca_vhist = Me.ValFianca_vhist
+			If Not Me.IsColumnNull("NomeSegIncendio_vhist") Then myInfoData.NomeSegIncendio_vhist = Me.NomeSegIncendio_vhist
+			If Not Me.IsColumnNull("ApoliceSegIncendio_vhist") Then myInfoData.ApoliceSegIncendio_vhist = Me.ApoliceSegIncendio_vhist
+			If Not Me.IsColumnNull("ValSegIncendio_vhist") Then myInfoData.ValSegIncendio_vhist = Me.ValSegIncendio_vhist
+			If Not Me.IsColumnNull("DataVencSegIncendio_vhist") Then myInfoData.DataVencSegIncendio_vhist = Me.DataVencSegIncendio_vhist
 			myInfoData.ValDescontoImposto_vhist = Me.ValDescontoImposto_vhist
-			If Me.IsColumnNull("DataAprovacao_vhist") Then Me.SetColumnNull("DataAprovacao_vhist") Else myInfoData.DataAprovacao_vhist = Me.DataAprovacao_vhist
-			If Me.IsColumnNull("UsrAprovacao_vhist") Then Me.SetColumnNull("UsrAprovacao_vhist") Else myInfoData.UsrAprovacao_vhist = Me.UsrAprovacao_vhist
-			If Me.IsColumnNull("HistLanc_vhist") Then Me.SetColumnNull("HistLanc_vhist") Else myInfoData.HistLanc_vhist = Me.HistLanc_vhist
-			If Me.IsColumnNull("HistLancRec_vhist") Then Me.SetColumnNull("HistLancRec_vhist") Else myInfoData.HistLancRec_vhist = Me.HistLancRec_vhist
-			If Me.IsColumnNull("HistLancJurosCorrecao_vhist") Then Me.SetColumnNull("HistLancJurosCorrecao_vhist") Else myInfoData.HistLancJurosCorrecao_vhist = Me.HistLancJurosCorrecao_vhist
+			If Not Me.IsColumnNull("DataAprovacao_vhist") Then myInfoData.DataAprovacao_vhist = Me.DataAprovacao_vhist
+			If Not Me.IsColumnNull("UsrAprovacao_vhist") Then myInfoData.UsrAprovacao_vhist = Me.UsrAprovacao_vhist
+			If Not Me.IsColumnNull("HistLanc_vhist") Then myInfoData.HistLanc_vhist = Me.HistLanc_vhist
+			If Not Me.IsColumnNull("HistLancRec_vhist") Then myInfoData.HistLancRec_vhist = Me.HistLancRec_vhist
+			If Not Me.IsColumnNull("HistLancJurosCorrecao_vhist") Then myInfoData.HistLancJurosCorrecao_vhist = Me.HistLancJurosCorrecao_vhist
 			' These five flags are copied without null tests.
 			myInfoData.ZerarCorrecaoNegativa_vhist = Me.ZerarCorrecaoNegativa_vhist
 			myInfoData.JuroAtrasoMensal_vhist = Me.JuroAtrasoMensal_vhist
 			myInfoData.CorrecaoCrescente_vhist = Me.CorrecaoCrescente_vhist
 			myInfoData.SPEDPisCofins_vhist = Me.SPEDPisCofins_vhist
 			myInfoData.CorrecaoAtrasoPerson_vhist = Me.CorrecaoAtrasoPerson_vhist
-			If Me.IsColumnNull("ContratoCEF_vhist") Then Me.SetColumnNull("ContratoCEF_vhist") Else myInfoData.ContratoCEF_vhist = Me.ContratoCEF_vhist
+			If Not Me.IsColumnNull("ContratoCEF_vhist") Then myInfoData.ContratoCEF_vhist = Me.ContratoCEF_vhist
 			myInfoData.Atividade_vhist = Me.Atividade_vhist
 			' The four provision values for Baixa and Cessao are unguarded, while their Cap
 			' counterparts just below are guarded.
@@ -119,25 +118,25 @@ Partial Public MustInherit Class _VendaHist
 			myInfoData.ValProvisaoLongoBaixa_vhist = Me.ValProvisaoLongoBaixa_vhist
 			myInfoData.ValProvisaoCurtoCessao_vhist = Me.ValProvisaoCurtoCessao_vhist
 			myInfoData.ValProvisaoLongoCessao_vhist = Me.ValProvisaoLongoCessao_vhist
-			If Me.IsColumnNull("CapProvisaoCurtoBaixa_vhist") Then Me.SetColumnNull("CapProvisaoCurtoBaixa_vhist") Else myInfoData.CapProvisaoCurtoBaixa_vhist = Me.CapProvisaoCurtoBaixa_vhist
-			If Me.IsColumnNull("CapProvisaoLongoBaixa_vhist") Then Me.SetColumnNull("CapProvisaoLongoBaixa_vhist") Else myInfoData.CapProvisaoLongoBaixa_vhist = Me.CapProvisaoLongoBaixa_vhist
-			If Me.IsColumnNull("HistLancBaixaProvisao_vhist") Then Me.SetColumnNull("HistLancBaixaProvisao_vhist") Else myInfoData.HistLancBaixaProvisao_vhist = Me.HistLancBaixaProvisao_vhist
+			If Not Me.IsColumnNull("CapProvisaoCurtoBaixa_vhist") Then myInfoData.CapProvisaoCurtoBaixa_vhist = Me.CapProvisaoCurtoBaixa_vhist
+			If Not Me.IsColumnNull("CapProvisaoLongoBaixa_vhist") Then myInfoData.CapProvisaoLongoBaixa_vhist = Me.CapProvisaoLongoBaixa_vhist
+			If Not Me.IsColumnNull("HistLancBaixaProvisao_vhist") Then myInfoData.HistLancBaixaProvisao_vhist = Me.HistLancBaixaProvisao_vhist
 			' These five lines have no null test.
 			myInfoData.Validador_vhist = Me.Validador_vhist
 			myInfoData.JurosAnual_vhist = Me.JurosAnual_vhist
 			myInfoData.PeriodoMesJuros_vhist = Me.PeriodoMesJuros_vhist
 			myInfoData.ValPrestServico_vhist = Me.ValPrestServico_vhist
 			myInfoData.AnteciparCorrecaoProxPer_vhist = Me.AnteciparCorrecaoProxPer_vhist
-			If Me.IsColumnNull("ValDescontoReneg_vhist") Then Me.SetColumnNull("ValDescontoReneg_vhist") Else myInfoData.ValDescontoReneg_vhist = Me.ValDescontoReneg_vhist
-			If Me.IsColumnNull("ValAcrescimoReneg_vhist") Then Me.SetColumnNull("ValAcrescimoReneg_vhist") Else myInfoData.ValAcrescimoReneg_vhist = Me.ValAcrescimoReneg_vhist
-			If Me.IsColumnNull("ValRenegociado_vhist") Then Me.SetColumnNull("ValRenegociado_vhist") Else myInfoData.ValRenegociado_vhist = Me.ValRenegociado_vhist
-			If Me.IsColumnNull("PendenteValidarAlcada_vhist") Then Me.SetColumnNull("PendenteValidarAlcada_vhist") Else myInfoData.PendenteValidarAlcada_vhist = Me.PendenteValidarAlcada_vhist
+			If Not Me.IsColumnNull("ValDescontoReneg_vhist") Then myInfoData.ValDescontoReneg_vhist = Me.ValDescontoReneg_vhist
+			If Not Me.IsColumnNull("ValAcrescimoReneg_vhist") Then myInfoData.ValAcrescimoReneg_vhist = Me.ValAcrescimoReneg_vhist
+			If Not Me.IsColumnNull("ValRenegociado_vhist") Then myInfoData.ValRenegociado_vhist = Me.ValRenegociado_vhist
+			If Not Me.IsColumnNull("PendenteValidarAlcada_vhist") Then myInfoData.PendenteValidarAlcada_vhist = Me.PendenteValidarAlcada_vhist
 			' RET_vhist is copied unconditionally, but NumRet_vhist on the next line is guarded.
 			myInfoData.RET_vhist = Me.RET_vhist
-			If Me.IsColumnNull("NumRet_vhist") Then Me.SetColumnNull("NumRet_vhist") Else myInfoData.NumRet_vhist = Me.NumRet_vhist
-			If Me.IsColumnNull("NumCsf_vhist") Then Me.SetColumnNull("NumCsf_vhist") Else myInfoData.NumCsf_vhist = Me.NumCsf_vhist
-			If Me.IsColumnNull("UtilizarDescUltimaParc_vhist") Then Me.SetColumnNull("UtilizarDescUltimaParc_vhist") Else myInfoData.UtilizarDescUltimaParc_vhist = Me.UtilizarDescUltimaParc_vhist
-			If Me.IsColumnNull("DataAssinaturaCessao_vhist") Then Me.SetColumnNull("DataAssinaturaCessao_vhist") Else myInfoData.DataAssinaturaCessao_vhist = Me.DataAssinaturaCessao_vhist
+			If Not Me.IsColumnNull("NumRet_vhist") Then myInfoData.NumRet_vhist = Me.NumRet_vhist
+			If Not Me.IsColumnNull("NumCsf_vhist") Then myInfoData.NumCsf_vhist = Me.NumCsf_vhist
+			If Not Me.IsColumnNull("UtilizarDescUltimaParc_vhist") Then myInfoData.UtilizarDescUltimaParc_vhist = Me.UtilizarDescUltimaParc_vhist
+			If Not Me.IsColumnNull("DataAssinaturaCessao_vhist") Then myInfoData.DataAssinaturaCessao_vhist = Me.DataAssinaturaCessao_vhist
 		End If
 
 		' The same instance is returned whether or not the row was copied. A caller that must tell

@@ -1647,9 +1647,7 @@ Public MustInherit Class _VendaImposto
 
             pVendaImpostoInfo.ValImposto_vimp = Me.ValImposto_vimp
 
-            If Me.IsColumnNull(ColumnNames.HistLanc_vimp) Then
-                Me.SetColumnNull(ColumnNames.HistLanc_vimp)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.HistLanc_vimp) Then
                 pVendaImpostoInfo.HistLanc_vimp = Me.HistLanc_vimp
             End If
         End If

@@ -1658,17 +1658,13 @@ End Sub
             objVendaImpostoHistInfo.NumVhist_vimph = Me.NumVhist_vimph
             objVendaImpostoHistInfo.CodDescCon_vimph = Me.CodDescCon_vimph
             ' When CAP_vimph is NULL, the Info field is left unset and not copied.
-            If MyBase.IsColumnNull(ColumnNames.CAP_vimph) Then
-                MyBase.SetColumnNull(ColumnNames.CAP_vimph)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.CAP_vimph) Then
                 objVendaImpostoHistInfo.CAP_vimph = Me.CAP_vimph
             End If
             objVendaImpostoHistInfo.ValBase_vimph = Me.ValBase_vimph
             objVendaImpostoHistInfo.PorcImposto_vimph = Me.PorcImposto_vimph
             objVendaImpostoHistInfo.ValImposto_vimph = Me.ValImposto_vimph
-            If MyBase.IsColumnNull(ColumnNames.HistLanc_vimph) Then
-                MyBase.SetColumnNull(ColumnNames.HistLanc_vimph)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.HistLanc_vimph) Then
                 objVendaImpostoHistInfo.HistLanc_vimph = Me.HistLanc_vimph
             End If
 

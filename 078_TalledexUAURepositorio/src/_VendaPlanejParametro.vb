@@ -2250,14 +2250,10 @@ Public MustInherit Class _VendaPlanejParametro
 			objVendaPlanejParametroInfo.DtJurosComJuros_vpp = DtJurosComJuros_vpp
 			' The two optional columns are copied only when not null. Otherwise the info keeps
 			' its defaults for them.
-			If IsColumnNull("DataSegJuros_vpp") Then
-				Me.SetColumnNull("DataSegJuros_vpp")
-			Else
+			If Not IsColumnNull("DataSegJuros_vpp") Then
 				objVendaPlanejParametroInfo.DataSegJuros_vpp = DataSegJuros_vpp
 			End If
-			If IsColumnNull("PorcSegJuros_vpp") Then
-				Me.SetColumnNull("PorcSegJuros_vpp")
-			Else
+			If Not IsColumnNull("PorcSegJuros_vpp") Then
 				objVendaPlanejParametroInfo.PorcSegJuros_vpp = PorcSegJuros_vpp
 			End If
 

@@ -971,9 +971,7 @@ Public MustInherit Class _VendaRecClientes
             objVendaRecClientesInfo.Cliente_Vrc = Cliente_Vrc
             objVendaRecClientesInfo.Tipo_Vrc = Tipo_Vrc
             ' A null PorcTitular_Vrc leaves the info's value unset instead of reading the column.
-            If Me.IsColumnNull("PorcTitular_Vrc") Then
-                Me.SetColumnNull("PorcTitular_Vrc")
-            Else
+            If Not Me.IsColumnNull("PorcTitular_Vrc") Then
                 objVendaRecClientesInfo.PorcTitular_Vrc = PorcTitular_Vrc
             End If
             objVendaRecClientesInfo.EmiteBoleto_Vrc = EmiteBoleto_Vrc

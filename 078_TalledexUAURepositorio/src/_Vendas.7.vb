@@ -415,45 +415,44 @@ Partial Public MustInherit Class _Vendas
             objInfoData.Obra_Ven = Obra_Ven
             objInfoData.Num_Ven = Num_Ven
             ' When the column is null, the typed property is never read and the VendasInfo field
-            ' keeps the default it got on construction. SetColumnNull acts on the entity's own
-            ' column, not on objInfoData. Every guarded line below follows this shape. The string
-            ' must match the property on the same line; otherwise the test checks one column and
-            ' the value is copied from another.
-            If IsColumnNull("Contrato_Ven") Then SetColumnNull("Contrato_Ven") Else objInfoData.Contrato_Ven = Contrato_Ven
-            If IsColumnNull("Vendedor_Ven") Then SetColumnNull("Vendedor_Ven") Else objInfoData.Vendedor_Ven = Vendedor_Ven
-            If IsColumnNull("Cliente_Ven") Then SetColumnNull("Cliente_Ven") Else objInfoData.Cliente_Ven = Cliente_Ven
-            If IsColumnNull("ValorTot_Ven") Then SetColumnNull("ValorTot_Ven") Else objInfoData.ValorTot_Ven = ValorTot_Ven
-            If IsColumnNull("Juros_Ven") Then SetColumnNull("Juros_Ven") Else objInfoData.Juros_Ven = Juros_Ven
-            If IsColumnNull("Multa_Ven") Then SetColumnNull("Multa_Ven") Else objInfoData.Multa_Ven = Multa_Ven
-            If IsColumnNull("Desconto_Ven") Then SetColumnNull("Desconto_Ven") Else objInfoData.Desconto_Ven = Desconto_Ven
-            If IsColumnNull("User_Ven") Then SetColumnNull("User_Ven") Else objInfoData.User_Ven = User_Ven
-            If IsColumnNull("IntExt_Ven") Then SetColumnNull("IntExt_Ven") Else objInfoData.IntExt_Ven = IntExt_Ven
-            If IsColumnNull("Data_Ven") Then SetColumnNull("Data_Ven") Else objInfoData.Data_Ven = Data_Ven
-            If IsColumnNull("Status_Ven") Then SetColumnNull("Status_Ven") Else objInfoData.Status_Ven = Status_Ven
-            If IsColumnNull("UserStatus_Ven") Then SetColumnNull("UserStatus_Ven") Else objInfoData.UserStatus_Ven = UserStatus_Ven
-            If IsColumnNull("Acrescimo_Ven") Then SetColumnNull("Acrescimo_Ven") Else objInfoData.Acrescimo_Ven = Acrescimo_Ven
-            If IsColumnNull("PlanoIndexador_Ven") Then SetColumnNull("PlanoIndexador_Ven") Else objInfoData.PlanoIndexador_Ven = PlanoIndexador_Ven
-            If IsColumnNull("JurContrato_ven") Then SetColumnNull("JurContrato_ven") Else objInfoData.JurContrato_ven = JurContrato_ven
-            If IsColumnNull("Adiantamento_ven") Then SetColumnNull("Adiantamento_ven") Else objInfoData.Adiantamento_ven = Adiantamento_ven
-            If IsColumnNull("StatusEscritura_Ven") Then SetColumnNull("StatusEscritura_Ven") Else objInfoData.StatusEscritura_Ven = StatusEscritura_Ven
-            If IsColumnNull("StatusCobranca_Ven") Then SetColumnNull("StatusCobranca_Ven") Else objInfoData.StatusCobranca_Ven = StatusCobranca_Ven
-            If IsColumnNull("VlrCorretagem_Ven") Then SetColumnNull("VlrCorretagem_Ven") Else objInfoData.VlrCorretagem_Ven = VlrCorretagem_Ven
-            If IsColumnNull("VlrLiberarCorretor_Ven") Then SetColumnNull("VlrLiberarCorretor_Ven") Else objInfoData.VlrLiberarCorretor_Ven = VlrLiberarCorretor_Ven
-            If IsColumnNull("ReajusteAnual_Ven") Then SetColumnNull("ReajusteAnual_Ven") Else objInfoData.ReajusteAnual_Ven = ReajusteAnual_Ven
-            If IsColumnNull("GerarResiduo_Ven") Then SetColumnNull("GerarResiduo_Ven") Else objInfoData.GerarResiduo_Ven = GerarResiduo_Ven
+            ' keeps the default it got on construction. Every guarded line below follows this
+            ' shape. The string must match the property on the same line; otherwise the test checks
+            ' one column and the value is copied from another.
+            If Not IsColumnNull("Contrato_Ven") Then objInfoData.Contrato_Ven = Contrato_Ven
+            If Not IsColumnNull("Vendedor_Ven") Then objInfoData.Vendedor_Ven = Vendedor_Ven
+            If Not IsColumnNull("Cliente_Ven") Then objInfoData.Cliente_Ven = Cliente_Ven
+            If Not IsColumnNull("ValorTot_Ven") Then objInfoData.ValorTot_Ven = ValorTot_Ven
+            If Not IsColumnNull("Juros_Ven") Then objInfoData.Juros_Ven = Juros_Ven
+            If Not IsColumnNull("Multa_Ven") Then objInfoData.Multa_Ven = Multa_Ven
+            If Not IsColumnNull("Desconto_Ven") Then objInfoData.Desconto_Ven = Desconto_Ven
+            If Not IsColumnNull("User_Ven") Then objInfoData.User_Ven = User_Ven
+            If Not IsColumnNull("IntExt_Ven") Then objInfoData.IntExt_Ven = IntExt_Ven
+            If Not IsColumnNull("Data_Ven") Then objInfoData.Data_Ven = Data_Ven
+            If Not IsColumnNull("Status_Ven") Then objInfoData.Status_Ven = Status_Ven
+            If Not IsColumnNull("UserStatus_Ven") Then objInfoData.UserStatus_Ven = UserStatus_Ven
+            If Not IsColumnNull("Acrescimo_Ven") Then objInfoData.Acrescimo_Ven = Acrescimo_Ven
+            If Not IsColumnNull("PlanoIndexador_Ven") Then objInfoData.PlanoIndexador_Ven = PlanoIndexador_Ven
+            If Not IsColumnNull("JurContrato_ven") Then objInfoData.JurContrato_ven = JurContrato_ven
+            If Not IsColumnNull("Adiantamento_ven") Then objInfoData.Adiantamento_ven = Adiantamento_ven
+            If Not IsColumnNull("StatusEscritura_Ven") Then objInfoData.StatusEscritura_Ven = StatusEscritura_Ven
+            If Not IsColumnNull("StatusCobranca_Ven") Then objInfoData.StatusCobranca_Ven = StatusCobranca_Ven
+            If Not IsColumnNull("VlrCorretagem_Ven") Then objInfoData.VlrCorretagem_Ven = VlrCorretagem_Ven
+            If Not IsColumnNull("VlrLiberarCorretor_Ven") Then objInfoData.VlrLiberarCorretor_Ven = VlrLiberarCorretor_Ven
+            If Not IsColumnNull("ReajusteAnual_Ven") Then objInfoData.ReajusteAnual_Ven = ReajusteAnual_Ven
+            If Not IsColumnNull("GerarResiduo_Ven") Then objInfoData.GerarResiduo_Ven = GerarResiduo_Ven
             ' CarenciaAtraso_Ven and RetroagirIdx_Ven are read unguarded, although their
             ' neighbours GerarResiduo_Ven and DataBaseResiduo_Ven are guarded. The choice is made
             ' per column, so keep each line's form when moving or regrouping lines.
             objInfoData.CarenciaAtraso_Ven = CarenciaAtraso_Ven
             objInfoData.RetroagirIdx_Ven = RetroagirIdx_Ven
-            If IsColumnNull("DataBaseResiduo_Ven") Then SetColumnNull("DataBaseResiduo_Ven") Else objInfoData.DataBaseResiduo_Ven = DataBaseResiduo_Ven
+            If Not IsColumnNull("DataBaseResiduo_Ven") Then objInfoData.DataBaseResiduo_Ven = DataBaseResiduo_Ven
             objInfoData.CorrecaoAtr_Ven = CorrecaoAtr_Ven
             objInfoData.CorrecaoProRata_Ven = CorrecaoProRata_Ven
-            If IsColumnNull("Anexos_ven") Then SetColumnNull("Anexos_ven") Else objInfoData.Anexos_ven = Anexos_ven
-            If IsColumnNull("DataCessao_Ven") Then SetColumnNull("DataCessao_Ven") Else objInfoData.DataCessao_Ven = DataCessao_Ven
-            If IsColumnNull("DataCancel_Ven") Then SetColumnNull("DataCancel_Ven") Else objInfoData.DataCancel_Ven = DataCancel_Ven
-            If IsColumnNull("CodDvg_Ven") Then SetColumnNull("CodDvg_Ven") Else objInfoData.CodDvg_Ven = CodDvg_Ven
-            If IsColumnNull("NumFin_Ven") Then SetColumnNull("NumFin_Ven") Else objInfoData.NumFin_Ven = NumFin_Ven
+            If Not IsColumnNull("Anexos_ven") Then objInfoData.Anexos_ven = Anexos_ven
+            If Not IsColumnNull("DataCessao_Ven") Then objInfoData.DataCessao_Ven = DataCessao_Ven
+            If Not IsColumnNull("DataCancel_Ven") Then objInfoData.DataCancel_Ven = DataCancel_Ven
+            If Not IsColumnNull("CodDvg_Ven") Then objInfoData.CodDvg_Ven = CodDvg_Ven
+            If Not IsColumnNull("NumFin_Ven") Then objInfoData.NumFin_Ven = NumFin_Ven
             objInfoData.AniversarioContr_Ven = AniversarioContr_Ven
             objInfoData.CobrarTaxaBol_Ven = CobrarTaxaBol_Ven
             ' DataCad_Ven is the only date here copied without IsColumnNull. Data_Ven,
@@ -466,55 +465,55 @@ Partial Public MustInherit Class _Vendas
             objInfoData.DiaRepasse_Ven = DiaRepasse_Ven
             objInfoData.ValProvisaoCurto_Ven = ValProvisaoCurto_Ven
             objInfoData.ValProvisaoLongo_Ven = ValProvisaoLongo_Ven
-            If IsColumnNull("CapProvisaoCurto_Ven") Then SetColumnNull("CapProvisaoCurto_Ven") Else objInfoData.CapProvisaoCurto_Ven = CapProvisaoCurto_Ven
-            If IsColumnNull("CapProvisaoLongo_Ven") Then SetColumnNull("CapProvisaoLongo_Ven") Else objInfoData.CapProvisaoLongo_Ven = CapProvisaoLongo_Ven
+            If Not IsColumnNull("CapProvisaoCurto_Ven") Then objInfoData.CapProvisaoCurto_Ven = CapProvisaoCurto_Ven
+            If Not IsColumnNull("CapProvisaoLongo_Ven") Then objInfoData.CapProvisaoLongo_Ven = CapProvisaoLongo_Ven
             objInfoData.CarenciaAtrasoCorrecao_ven = CarenciaAtrasoCorrecao_ven
             objInfoData.AntecipaCorrecao_ven = AntecipaCorrecao_ven
             objInfoData.CobrarJurosRecPosChave_ven = CobrarJurosRecPosChave_ven
-            If IsColumnNull("DataIniContrato_Ven") Then SetColumnNull("DataIniContrato_Ven") Else objInfoData.DataIniContrato_Ven = DataIniContrato_Ven
-            If IsColumnNull("DataFimContrato_Ven") Then SetColumnNull("DataFimContrato_Ven") Else objInfoData.DataFimContrato_Ven = DataFimContrato_Ven
+            If Not IsColumnNull("DataIniContrato_Ven") Then objInfoData.DataIniContrato_Ven = DataIniContrato_Ven
+            If Not IsColumnNull("DataFimContrato_Ven") Then objInfoData.DataFimContrato_Ven = DataFimContrato_Ven
             objInfoData.TipoFianca_ven = TipoFianca_ven
-            If IsColumnNull("Txt1Fianca_ven") Then SetColumnNull("Txt1Fianca_ven") Else objInfoData.Txt1Fianca_ven = Txt1Fianca_ven
-            If IsColumnNull("Txt2Fianca_ven") Then SetColumnNull("Txt2Fianca_ven") Else objInfoData.Txt2Fianca_ven = Txt2Fianca_ven
-            If IsColumnNull("Txt3Fianca_ven") Then SetColumnNull("Txt3Fianca_ven") Else objInfoData.Txt3Fianca_ven = Txt3Fianca_ven
-            If IsColumnNull("DataFianca_ven") Then SetColumnNull("DataFianca_ven") Else objInfoData.DataFianca_ven = DataFianca_ven
-            If IsColumnNull("ValFianca_ven") Then SetColumnNull("ValFianca_ven") Else objInfoData.ValFianca_ven = ValFianca_ven
-            If IsColumnNull("NomeSegIncendio_ven") Then SetColumnNull("NomeSegIncendio_ven") Else objInfoData.NomeSegIncendio_ven = NomeSegIncendio_ven
-            If IsColumnNull("ApoliceSegIncendio_ven") Then SetColumnNull("ApoliceSegIncendio_ven") Else objInfoData.ApoliceSegIncendio_ven = ApoliceSegIncendio_ven
-            If IsColumnNull("ValSegIncendio_ven") Then SetColumnNull("ValSegIncendio_ven") Else objInfoData.ValSegIncendio_ven = ValSegIncendio_ven
-            If IsColumnNull("DataVencSegIncendio_ven") Then SetColumnNull("DataVencSegIncendio_ven") Else objInfoData.DataVencSegIncendio_ven = DataVencSegIncendio_ven
+            If Not IsColumnNull("Txt1Fianca_ven") Then objInfoData.Txt1Fianca_ven = Txt1Fianca_ven
+            If Not IsColumnNull("Txt2Fianca_ven") Then objInfoData.Txt2Fianca_ven = Txt2Fianca_ven
+            If Not IsColumnNull("Txt3Fianca_ven") Then objInfoData.Txt3Fianca_ven = Txt3Fianca_ven
+            If Not IsColumnNull("DataFianca_ven") Then objInfoData.DataFianca_ven = DataFianca_ven
+            If Not IsColumnNull("ValFianca_ven") Then objInfoData.ValFianca_ven = ValFianca_ven
+            If Not IsColumnNull("NomeSegIncendio_ven") Then objInfoData.NomeSegIncendio_ven = NomeSegIncendio_ven
+            If Not IsColumnNull("ApoliceSegIncendio_ven") Then objInfoData.ApoliceSegIncendio_ven = ApoliceSegIncendio_ven
+            If Not IsColumnNull("ValSegIncendio_ven") Then objInfoData.ValSegIncendio_ven = ValSegIncendio_ven
+            If Not IsColumnNull("DataVencSegIncendio_ven") Then objInfoData.DataVencSegIncendio_ven = DataVencSegIncendio_ven
             ' MultaFracionada_ven, AntecipaJurosLinear_ven and ValDescontoImposto_ven are copied
             ' unconditionally. The fianca and insurance values just above all pass through the
             ' null check first.
             objInfoData.MultaFracionada_ven = MultaFracionada_ven
             objInfoData.AntecipaJurosLinear_ven = AntecipaJurosLinear_ven
             objInfoData.ValDescontoImposto_ven = ValDescontoImposto_ven
-            If IsColumnNull("PeriodoMesReajuste_ven") Then SetColumnNull("PeriodoMesReajuste_ven") Else objInfoData.PeriodoMesReajuste_ven = PeriodoMesReajuste_ven
-            If IsColumnNull("HistLanc_ven") Then SetColumnNull("HistLanc_ven") Else objInfoData.HistLanc_ven = HistLanc_ven
-            If IsColumnNull("HistLancRec_ven") Then SetColumnNull("HistLancRec_ven") Else objInfoData.HistLancRec_ven = HistLancRec_ven
-            If IsColumnNull("HistLancJurosCorrecao_ven") Then SetColumnNull("HistLancJurosCorrecao_ven") Else objInfoData.HistLancJurosCorrecao_ven = HistLancJurosCorrecao_ven
+            If Not IsColumnNull("PeriodoMesReajuste_ven") Then objInfoData.PeriodoMesReajuste_ven = PeriodoMesReajuste_ven
+            If Not IsColumnNull("HistLanc_ven") Then objInfoData.HistLanc_ven = HistLanc_ven
+            If Not IsColumnNull("HistLancRec_ven") Then objInfoData.HistLancRec_ven = HistLancRec_ven
+            If Not IsColumnNull("HistLancJurosCorrecao_ven") Then objInfoData.HistLancJurosCorrecao_ven = HistLancJurosCorrecao_ven
             objInfoData.ZerarCorrecaoNegativa_ven = ZerarCorrecaoNegativa_ven
             objInfoData.JuroAtrasoMensal_ven = JuroAtrasoMensal_ven
             objInfoData.CorrecaoCrescente_ven = CorrecaoCrescente_ven
             objInfoData.SPEDPisCofins_ven = SPEDPisCofins_ven
             objInfoData.CorrecaoAtrasoPerson_ven = CorrecaoAtrasoPerson_ven
-            If IsColumnNull("ContratoCEF_ven") Then SetColumnNull("ContratoCEF_ven") Else objInfoData.ContratoCEF_ven = ContratoCEF_ven
+            If Not IsColumnNull("ContratoCEF_ven") Then objInfoData.ContratoCEF_ven = ContratoCEF_ven
             objInfoData.Atividade_ven = Atividade_ven
             objInfoData.ValProvisaoCurtoBaixa_ven = ValProvisaoCurtoBaixa_ven
             objInfoData.ValProvisaoLongoBaixa_ven = ValProvisaoLongoBaixa_ven
             objInfoData.ValProvisaoCurtoCessao_ven = ValProvisaoCurtoCessao_ven
             objInfoData.ValProvisaoLongoCessao_ven = ValProvisaoLongoCessao_ven
-            If IsColumnNull("CapProvisaoCurtoBaixa_ven") Then SetColumnNull("CapProvisaoCurtoBaixa_ven") Else objInfoData.CapProvisaoCurtoBaixa_ven = CapProvisaoCurtoBaixa_ven
-            If IsColumnNull("CapProvisaoLongoBaixa_ven") Then SetColumnNull("CapProvisaoLongoBaixa_ven") Else objInfoData.CapProvisaoLongoBaixa_ven = CapProvisaoLongoBaixa_ven
-            If IsColumnNull("HistLancBaixaProvisao_ven") Then SetColumnNull("HistLancBaixaProvisao_ven") Else objInfoData.HistLancBaixaProvisao_ven = HistLancBaixaProvisao_ven
+            If Not IsColumnNull("CapProvisaoCurtoBaixa_ven") Then objInfoData.CapProvisaoCurtoBaixa_ven = CapProvisaoCurtoBaixa_ven
+            If Not IsColumnNull("CapProvisaoLongoBaixa_ven") Then objInfoData.CapProvisaoLongoBaixa_ven = CapProvisaoLongoBaixa_ven
+            If Not IsColumnNull("HistLancBaixaProvisao_ven") Then objInfoData.HistLancBaixaProvisao_ven = HistLancBaixaProvisao_ven
             objInfoData.Validador_ven = Validador_ven
             objInfoData.JurosAnual_ven = JurosAnual_ven
             objInfoData.PeriodoMesJuros_ven = PeriodoMesJuros_ven
             objInfoData.ValPrestServico_ven = ValPrestServico_ven
             objInfoData.AnteciparCorrecaoProxPer_ven = AnteciparCorrecaoProxPer_ven
             objInfoData.RET_ven = RET_ven
-            If IsColumnNull("NumRet_ven") Then SetColumnNull("NumRet_ven") Else objInfoData.NumRet_ven = NumRet_ven
-            If IsColumnNull("NumCsf_ven") Then SetColumnNull("NumCsf_ven") Else objInfoData.NumCsf_ven = NumCsf_ven
+            If Not IsColumnNull("NumRet_ven") Then objInfoData.NumRet_ven = NumRet_ven
+            If Not IsColumnNull("NumCsf_ven") Then objInfoData.NumCsf_ven = NumCsf_ven
             objInfoData.UtilizarDescUltimaParc_ven = UtilizarDescUltimaParc_ven
         End If
 

@@ -554,9 +554,7 @@ Public MustInherit Class _VendasBloqManut
 
             ' When the date column is null, the info object's date is left unset instead of
             ' receiving a DateTime value.
-            If IsColumnNull("DataCad_vbloq") Then
-                MyBase.SetColumnNull("DataCad_vbloq")
-            Else
+            If Not IsColumnNull("DataCad_vbloq") Then
                 objVendasBloqManutInfo.DataCad_vbloq = DataCad_vbloq
             End If
 

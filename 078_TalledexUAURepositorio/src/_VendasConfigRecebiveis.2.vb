@@ -201,44 +201,32 @@ End Sub
 	
 	
            ' When a column is NULL, the matching info field is left unassigned.
-           If (IsColumnNull(ColumnNames.TipoContrato_vcr)) Then
-		  Me.SetColumnNull(ColumnNames.TipoContrato_vcr)
-	    Else
+           If Not IsColumnNull(ColumnNames.TipoContrato_vcr) Then
            	objVendasConfigRecebiveisInfo.TipoContrato_vcr = TipoContrato_vcr
 		End If
 	
 		
-           If (IsColumnNull(ColumnNames.TipoAmortizacao_vcr)) Then
-		  Me.SetColumnNull(ColumnNames.TipoAmortizacao_vcr)
-	    Else
+           If Not IsColumnNull(ColumnNames.TipoAmortizacao_vcr) Then
            	objVendasConfigRecebiveisInfo.TipoAmortizacao_vcr = TipoAmortizacao_vcr
 		End If
 	
 		
-           If (IsColumnNull(ColumnNames.IndicePreObra_vcr)) Then
-		  Me.SetColumnNull(ColumnNames.IndicePreObra_vcr)
-	    Else
+           If Not IsColumnNull(ColumnNames.IndicePreObra_vcr) Then
            	objVendasConfigRecebiveisInfo.IndicePreObra_vcr = IndicePreObra_vcr
 		End If
 	
 		
-           If (IsColumnNull(ColumnNames.IndicePosObra_vcr)) Then
-		  Me.SetColumnNull(ColumnNames.IndicePosObra_vcr)
-	    Else
+           If Not IsColumnNull(ColumnNames.IndicePosObra_vcr) Then
            	objVendasConfigRecebiveisInfo.IndicePosObra_vcr = IndicePosObra_vcr
 		End If
 	
 		
-           If (IsColumnNull(ColumnNames.JurosAnual_vcr)) Then
-		  Me.SetColumnNull(ColumnNames.JurosAnual_vcr)
-	    Else
+           If Not IsColumnNull(ColumnNames.JurosAnual_vcr) Then
            	objVendasConfigRecebiveisInfo.JurosAnual_vcr = JurosAnual_vcr
 		End If
 	
 		
-           If (IsColumnNull(ColumnNames.AplicacaoJuros_vcr)) Then
-		  Me.SetColumnNull(ColumnNames.AplicacaoJuros_vcr)
-	    Else
+           If Not IsColumnNull(ColumnNames.AplicacaoJuros_vcr) Then
            	objVendasConfigRecebiveisInfo.AplicacaoJuros_vcr = AplicacaoJuros_vcr
 		End If
 	

@@ -1766,33 +1766,23 @@ Public MustInherit Class _VendasFiancas
         info.TipoFianca_vf = Me.TipoFianca_vf
 
         ' Null columns are not copied, so the matching fields in info keep their defaults.
-        If MyBase.IsColumnNull(ColumnNames.Txt1Fianca_vf) Then
-            MyBase.SetColumnNull(ColumnNames.Txt1Fianca_vf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Txt1Fianca_vf) Then
             info.Txt1Fianca_vf = Me.Txt1Fianca_vf
         End If
 
-        If MyBase.IsColumnNull(ColumnNames.Txt2Fianca_vf) Then
-            MyBase.SetColumnNull(ColumnNames.Txt2Fianca_vf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Txt2Fianca_vf) Then
             info.Txt2Fianca_vf = Me.Txt2Fianca_vf
         End If
 
-        If MyBase.IsColumnNull(ColumnNames.Txt3Fianca_vf) Then
-            MyBase.SetColumnNull(ColumnNames.Txt3Fianca_vf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.Txt3Fianca_vf) Then
             info.Txt3Fianca_vf = Me.Txt3Fianca_vf
         End If
 
-        If MyBase.IsColumnNull(ColumnNames.DataFianca_vf) Then
-            MyBase.SetColumnNull(ColumnNames.DataFianca_vf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.DataFianca_vf) Then
             info.DataFianca_vf = Me.DataFianca_vf
         End If
 
-        If MyBase.IsColumnNull(ColumnNames.ValFianca_vf) Then
-            MyBase.SetColumnNull(ColumnNames.ValFianca_vf)
-        Else
+        If Not MyBase.IsColumnNull(ColumnNames.ValFianca_vf) Then
             info.ValFianca_vf = Me.ValFianca_vf
         End If
 

@@ -1331,19 +1331,13 @@ Public MustInherit Class _VendasFinanciamentoImobiliario
             objInfo.Empresa_vfi = Empresa_vfi
             objInfo.Obra_vfi = Obra_vfi
             objInfo.NumVen_vfi = NumVen_vfi
-            If IsColumnNull("DataAssinatura_vfi") Then
-                SetColumnNull("DataAssinatura_vfi")
-            Else
+            If Not IsColumnNull("DataAssinatura_vfi") Then
                 objInfo.DataAssinatura_vfi = DataAssinatura_vfi
             End If            
-            If IsColumnNull("ValorFinanciado_vfi") Then
-                SetColumnNull("ValorFinanciado_vfi")
-            Else
+            If Not IsColumnNull("ValorFinanciado_vfi") Then
                 objInfo.ValorFinanciado_vfi = ValorFinanciado_vfi
             End If            
-            If IsColumnNull("ValorPreFinanciamento_vfi") Then
-                SetColumnNull("ValorPreFinanciamento_vfi")
-            Else
+            If Not IsColumnNull("ValorPreFinanciamento_vfi") Then
                 objInfo.ValorPreFinanciamento_vfi = ValorPreFinanciamento_vfi
             End If            
         End If

@@ -3132,71 +3132,45 @@ Public MustInherit Class _VendasLogParc
 			objVendasLogParcInfo.NumParam_Vlp = Me.NumParam_Vlp
 			' A null column leaves the info field unassigned, so it keeps the info object's
 			' default.
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Tipo_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.Tipo_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Tipo_Vlp) Then
 				objVendasLogParcInfo.Tipo_Vlp = Me.Tipo_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.NumParc_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.NumParc_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.NumParc_Vlp) Then
 				objVendasLogParcInfo.NumParc_Vlp = Me.NumParc_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Valor_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.Valor_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Valor_Vlp) Then
 				objVendasLogParcInfo.Valor_Vlp = Me.Valor_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Juros_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.Juros_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Juros_Vlp) Then
 				objVendasLogParcInfo.Juros_Vlp = Me.Juros_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Como_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.Como_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Como_Vlp) Then
 				objVendasLogParcInfo.Como_Vlp = Me.Como_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.IdxReaj_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.IdxReaj_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.IdxReaj_Vlp) Then
 				objVendasLogParcInfo.IdxReaj_Vlp = Me.IdxReaj_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Amort_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.Amort_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.Amort_Vlp) Then
 				objVendasLogParcInfo.Amort_Vlp = Me.Amort_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.BeginEnd_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.BeginEnd_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.BeginEnd_Vlp) Then
 				objVendasLogParcInfo.BeginEnd_Vlp = Me.BeginEnd_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DtParc_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.DtParc_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DtParc_Vlp) Then
 				objVendasLogParcInfo.DtParc_Vlp = Me.DtParc_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DtJuros_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.DtJuros_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DtJuros_Vlp) Then
 				objVendasLogParcInfo.DtJuros_Vlp = Me.DtJuros_Vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DtReaj_Vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.DtReaj_Vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DtReaj_Vlp) Then
 				objVendasLogParcInfo.DtReaj_Vlp = Me.DtReaj_Vlp
 			End If
 			' Copied without a null check, as are the four columns at the end.
 			objVendasLogParcInfo.DtJurosComJuros_vlp = Me.DtJurosComJuros_vlp
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DataSegJuros_vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.DataSegJuros_vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.DataSegJuros_vlp) Then
 				objVendasLogParcInfo.DataSegJuros_vlp = Me.DataSegJuros_vlp
 			End If
-			If MyBase.IsColumnNull(_VendasLogParc.ColumnNames.PorcSegJuros_vlp) Then
-				MyBase.SetColumnNull(_VendasLogParc.ColumnNames.PorcSegJuros_vlp)
-			Else
+			If Not MyBase.IsColumnNull(_VendasLogParc.ColumnNames.PorcSegJuros_vlp) Then
 				objVendasLogParcInfo.PorcSegJuros_vlp = Me.PorcSegJuros_vlp
 			End If
 			objVendasLogParcInfo.CarenciaAtraso_vlp = Me.CarenciaAtraso_vlp

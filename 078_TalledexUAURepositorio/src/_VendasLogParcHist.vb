@@ -3139,14 +3139,10 @@ Public MustInherit Class _VendasLogParcHist
             objInfo.DtJurosComJuros_Vlp = Me.DtJurosComJuros_Vlp
             ' When DataSegJuros_vlp or PorcSegJuros_vlp is null in the row, the matching field
             ' of objInfo is left at its default.
-            If MyBase.IsColumnNull("DataSegJuros_vlp") Then
-                MyBase.SetColumnNull("DataSegJuros_vlp")
-            Else
+            If Not MyBase.IsColumnNull("DataSegJuros_vlp") Then
                 objInfo.DataSegJuros_vlp = Me.DataSegJuros_vlp
             End If
-            If MyBase.IsColumnNull("PorcSegJuros_vlp") Then
-                MyBase.SetColumnNull("PorcSegJuros_vlp")
-            Else
+            If Not MyBase.IsColumnNull("PorcSegJuros_vlp") Then
                 objInfo.PorcSegJuros_vlp = Me.PorcSegJuros_vlp
             End If
             objInfo.CarenciaAtraso_vlp = Me.CarenciaAtraso_vlp

@@ -31,156 +31,112 @@ Partial Public MustInherit Class _VendasRecebidas
             ' This is the pattern for nullable columns. When the column is null, the info
             ' property is not assigned and keeps its constructor value, so the caller cannot
             ' tell a null column from a column holding that same value.
-            If IsColumnNull("Contrato_VRec") Then
-                SetColumnNull("Contrato_VRec")
-            Else
+            If Not IsColumnNull("Contrato_VRec") Then
                 objInfo.Contrato_VRec = Me.Contrato_VRec
 
             End If
 
-            If IsColumnNull("Vendedor_VRec") Then
-                SetColumnNull("Vendedor_VRec")
-            Else
+            If Not IsColumnNull("Vendedor_VRec") Then
                 objInfo.Vendedor_VRec = Me.Vendedor_VRec
 
             End If
 
-            If IsColumnNull("Cliente_VRec") Then
-                SetColumnNull("Cliente_VRec")
-            Else
+            If Not IsColumnNull("Cliente_VRec") Then
                 objInfo.Cliente_VRec = Me.Cliente_VRec
 
             End If
 
-            If IsColumnNull("ValorTot_VRec") Then
-                SetColumnNull("ValorTot_VRec")
-            Else
+            If Not IsColumnNull("ValorTot_VRec") Then
                 objInfo.ValorTot_VRec = Me.ValorTot_VRec
 
             End If
 
-            If IsColumnNull("Juros_VRec") Then
-                SetColumnNull("Juros_VRec")
-            Else
+            If Not IsColumnNull("Juros_VRec") Then
                 objInfo.Juros_VRec = Me.Juros_VRec
 
             End If
 
-            If IsColumnNull("Multa_VRec") Then
-                SetColumnNull("Multa_VRec")
-            Else
+            If Not IsColumnNull("Multa_VRec") Then
                 objInfo.Multa_VRec = Me.Multa_VRec
 
             End If
 
-            If IsColumnNull("Desconto_VRec") Then
-                SetColumnNull("Desconto_VRec")
-            Else
+            If Not IsColumnNull("Desconto_VRec") Then
                 objInfo.Desconto_VRec = Me.Desconto_VRec
 
             End If
 
-            If IsColumnNull("User_VRec") Then
-                SetColumnNull("User_VRec")
-            Else
+            If Not IsColumnNull("User_VRec") Then
                 objInfo.User_VRec = Me.User_VRec
 
             End If
 
-            If IsColumnNull("IntExt_VRec") Then
-                SetColumnNull("IntExt_VRec")
-            Else
+            If Not IsColumnNull("IntExt_VRec") Then
                 objInfo.IntExt_VRec = Me.IntExt_VRec
 
             End If
 
-            If IsColumnNull("Data_VRec") Then
-                SetColumnNull("Data_VRec")
-            Else
+            If Not IsColumnNull("Data_VRec") Then
                 objInfo.Data_VRec = Me.Data_VRec
 
             End If
 
-            If IsColumnNull("Status_VRec") Then
-                SetColumnNull("Status_VRec")
-            Else
+            If Not IsColumnNull("Status_VRec") Then
                 objInfo.Status_VRec = Me.Status_VRec
 
             End If
 
-            If IsColumnNull("UserStatus_VRec") Then
-                SetColumnNull("UserStatus_VRec")
-            Else
+            If Not IsColumnNull("UserStatus_VRec") Then
                 objInfo.UserStatus_VRec = Me.UserStatus_VRec
 
             End If
 
-            If IsColumnNull("Acrescimo_VRec") Then
-                SetColumnNull("Acrescimo_VRec")
-            Else
+            If Not IsColumnNull("Acrescimo_VRec") Then
                 objInfo.Acrescimo_VRec = Me.Acrescimo_VRec
 
             End If
 
-            If IsColumnNull("PlanoIndexador_VRec") Then
-                SetColumnNull("PlanoIndexador_VRec")
-            Else
+            If Not IsColumnNull("PlanoIndexador_VRec") Then
                 objInfo.PlanoIndexador_VRec = Me.PlanoIndexador_VRec
 
             End If
 
-            If IsColumnNull("JurContrato_VRec") Then
-                SetColumnNull("JurContrato_VRec")
-            Else
+            If Not IsColumnNull("JurContrato_VRec") Then
                 objInfo.JurContrato_VRec = Me.JurContrato_VRec
 
             End If
 
-            If IsColumnNull("Adiantamento_VRec") Then
-                SetColumnNull("Adiantamento_VRec")
-            Else
+            If Not IsColumnNull("Adiantamento_VRec") Then
                 objInfo.Adiantamento_VRec = Me.Adiantamento_VRec
 
             End If
 
-            If IsColumnNull("StatusEscritura_VRec") Then
-                SetColumnNull("StatusEscritura_VRec")
-            Else
+            If Not IsColumnNull("StatusEscritura_VRec") Then
                 objInfo.StatusEscritura_VRec = Me.StatusEscritura_VRec
 
             End If
 
-            If IsColumnNull("StatusCobranca_VRec") Then
-                SetColumnNull("StatusCobranca_VRec")
-            Else
+            If Not IsColumnNull("StatusCobranca_VRec") Then
                 objInfo.StatusCobranca_VRec = Me.StatusCobranca_VRec
 
             End If
 
-            If IsColumnNull("VlrCorretagem_VRec") Then
-                SetColumnNull("VlrCorretagem_VRec")
-            Else
+            If Not IsColumnNull("VlrCorretagem_VRec") Then
                 objInfo.VlrCorretagem_VRec = Me.VlrCorretagem_VRec
 
             End If
 
-            If IsColumnNull("VlrLiberarCorretor_VRec") Then
-                SetColumnNull("VlrLiberarCorretor_VRec")
-            Else
+            If Not IsColumnNull("VlrLiberarCorretor_VRec") Then
                 objInfo.VlrLiberarCorretor_VRec = Me.VlrLiberarCorretor_VRec
 
             End If
 
-            If IsColumnNull("ReajusteAnual_VRec") Then
-                SetColumnNull("ReajusteAnual_VRec")
-            Else
+            If Not IsColumnNull("ReajusteAnual_VRec") Then
                 objInfo.ReajusteAnual_VRec = Me.ReajusteAnual_VRec
 
             End If
 
-            If IsColumnNull("GerarResiduo_VRec") Then
-                SetColumnNull("GerarResiduo_VRec")
-            Else
+            If Not IsColumnNull("GerarResiduo_VRec") Then
                 objInfo.GerarResiduo_VRec = Me.GerarResiduo_VRec
 
             End If
@@ -191,9 +147,7 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.RetroagirIdx_VRec = Me.RetroagirIdx_VRec
 
-            If IsColumnNull("DataBaseResiduo_Vrec") Then
-                SetColumnNull("DataBaseResiduo_Vrec")
-            Else
+            If Not IsColumnNull("DataBaseResiduo_Vrec") Then
                 objInfo.DataBaseResiduo_Vrec = Me.DataBaseResiduo_Vrec
 
             End If
@@ -203,37 +157,27 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.CorrecaoProRata_VRec = Me.CorrecaoProRata_VRec
 
-            If IsColumnNull("Anexos_Vrec") Then
-                SetColumnNull("Anexos_Vrec")
-            Else
+            If Not IsColumnNull("Anexos_Vrec") Then
                 objInfo.Anexos_Vrec = Me.Anexos_Vrec
 
             End If
 
-            If IsColumnNull("DataCessao_Vrec") Then
-                SetColumnNull("DataCessao_Vrec")
-            Else
+            If Not IsColumnNull("DataCessao_Vrec") Then
                 objInfo.DataCessao_Vrec = Me.DataCessao_Vrec
 
             End If
 
-            If IsColumnNull("DataCancel_Vrec") Then
-                SetColumnNull("DataCancel_Vrec")
-            Else
+            If Not IsColumnNull("DataCancel_Vrec") Then
                 objInfo.DataCancel_Vrec = Me.DataCancel_Vrec
 
             End If
 
-            If IsColumnNull("CodDvg_Vrec") Then
-                SetColumnNull("CodDvg_Vrec")
-            Else
+            If Not IsColumnNull("CodDvg_Vrec") Then
                 objInfo.CodDvg_Vrec = Me.CodDvg_Vrec
 
             End If
 
-            If IsColumnNull("NumFin_Vrec") Then
-                SetColumnNull("NumFin_Vrec")
-            Else
+            If Not IsColumnNull("NumFin_Vrec") Then
                 objInfo.NumFin_Vrec = Me.NumFin_Vrec
 
             End If
@@ -259,16 +203,12 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.ValProvisaoLongo_VRec = Me.ValProvisaoLongo_VRec
 
-            If IsColumnNull("CapProvisaoCurto_Vrec") Then
-                SetColumnNull("CapProvisaoCurto_Vrec")
-            Else
+            If Not IsColumnNull("CapProvisaoCurto_Vrec") Then
                 objInfo.CapProvisaoCurto_Vrec = Me.CapProvisaoCurto_Vrec
 
             End If
 
-            If IsColumnNull("CapProvisaoLongo_Vrec") Then
-                SetColumnNull("CapProvisaoLongo_Vrec")
-            Else
+            If Not IsColumnNull("CapProvisaoLongo_Vrec") Then
                 objInfo.CapProvisaoLongo_Vrec = Me.CapProvisaoLongo_Vrec
 
             End If
@@ -280,16 +220,12 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.CobrarJurosRecPosChave_Vrec = Me.CobrarJurosRecPosChave_Vrec
 
-            If IsColumnNull("DataIniContrato_Vrec") Then
-                SetColumnNull("DataIniContrato_Vrec")
-            Else
+            If Not IsColumnNull("DataIniContrato_Vrec") Then
                 objInfo.DataIniContrato_Vrec = Me.DataIniContrato_Vrec
 
             End If
 
-            If IsColumnNull("DataFimContrato_Vrec") Then
-                SetColumnNull("DataFimContrato_Vrec")
-            Else
+            If Not IsColumnNull("DataFimContrato_Vrec") Then
                 objInfo.DataFimContrato_Vrec = Me.DataFimContrato_Vrec
 
             End If
@@ -298,65 +234,47 @@ Partial Public MustInherit Class _VendasRecebidas
             ' columns after it are null-checked.
             objInfo.TipoFianca_vrec = Me.TipoFianca_vrec
 
-            If IsColumnNull("Txt1Fianca_vrec") Then
-                SetColumnNull("Txt1Fianca_vrec")
-            Else
+            If Not IsColumnNull("Txt1Fianca_vrec") Then
                 objInfo.Txt1Fianca_vrec = Me.Txt1Fianca_vrec
 
             End If
 
-            If IsColumnNull("Txt2Fianca_vrec") Then
-                SetColumnNull("Txt2Fianca_vrec")
-            Else
+            If Not IsColumnNull("Txt2Fianca_vrec") Then
                 objInfo.Txt2Fianca_vrec = Me.Txt2Fianca_vrec
 
             End If
 
-            If IsColumnNull("Txt3Fianca_vrec") Then
-                SetColumnNull("Txt3Fianca_vrec")
-            Else
+            If Not IsColumnNull("Txt3Fianca_vrec") Then
                 objInfo.Txt3Fianca_vrec = Me.Txt3Fianca_vrec
 
             End If
 
-            If IsColumnNull("DataFianca_vrec") Then
-                SetColumnNull("DataFianca_vrec")
-            Else
+            If Not IsColumnNull("DataFianca_vrec") Then
                 objInfo.DataFianca_vrec = Me.DataFianca_vrec
 
             End If
 
-            If IsColumnNull("ValFianca_vrec") Then
-                SetColumnNull("ValFianca_vrec")
-            Else
+            If Not IsColumnNull("ValFianca_vrec") Then
                 objInfo.ValFianca_vrec = Me.ValFianca_vrec
 
             End If
 
-            If IsColumnNull("NomeSegIncendio_vrec") Then
-                SetColumnNull("NomeSegIncendio_vrec")
-            Else
+            If Not IsColumnNull("NomeSegIncendio_vrec") Then
                 objInfo.NomeSegIncendio_vrec = Me.NomeSegIncendio_vrec
 
             End If
 
-            If IsColumnNull("ApoliceSegIncendio_vrec") Then
-                SetColumnNull("ApoliceSegIncendio_vrec")
-            Else
+            If Not IsColumnNull("ApoliceSegIncendio_vrec") Then
                 objInfo.ApoliceSegIncendio_vrec = Me.ApoliceSegIncendio_vrec
 
             End If
 
-            If IsColumnNull("ValSegIncendio_vrec") Then
-                SetColumnNull("ValSegIncendio_vrec")
-            Else
+            If Not IsColumnNull("ValSegIncendio_vrec") Then
                 objInfo.ValSegIncendio_vrec = Me.ValSegIncendio_vrec
 
             End If
 
-            If IsColumnNull("DataVencSegIncendio_vrec") Then
-                SetColumnNull("DataVencSegIncendio_vrec")
-            Else
+            If Not IsColumnNull("DataVencSegIncendio_vrec") Then
                 objInfo.DataVencSegIncendio_vrec = Me.DataVencSegIncendio_vrec
 
             End If
@@ -369,30 +287,22 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.ValDescontoImposto_vrec = Me.ValDescontoImposto_vrec
 
-            If IsColumnNull("PeriodoMesReajuste_vrec") Then
-                SetColumnNull("PeriodoMesReajuste_vrec")
-            Else
+            If Not IsColumnNull("PeriodoMesReajuste_vrec") Then
                 objInfo.PeriodoMesReajuste_vrec = Me.PeriodoMesReajuste_vrec
 
             End If
 
-            If IsColumnNull("HistLanc_vrec") Then
-                SetColumnNull("HistLanc_vrec")
-            Else
+            If Not IsColumnNull("HistLanc_vrec") Then
                 objInfo.HistLanc_vrec = Me.HistLanc_vrec
 
             End If
 
-            If IsColumnNull("HistLancRec_vrec") Then
-                SetColumnNull("HistLancRec_vrec")
-            Else
+            If Not IsColumnNull("HistLancRec_vrec") Then
                 objInfo.HistLancRec_vrec = Me.HistLancRec_vrec
 
             End If
 
-            If IsColumnNull("HistLancJurosCorrecao_vrec") Then
-                SetColumnNull("HistLancJurosCorrecao_vrec")
-            Else
+            If Not IsColumnNull("HistLancJurosCorrecao_vrec") Then
                 objInfo.HistLancJurosCorrecao_vrec = Me.HistLancJurosCorrecao_vrec
 
             End If
@@ -408,9 +318,7 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.CorrecaoAtrasoPerson_vrec = Me.CorrecaoAtrasoPerson_vrec
 
-            If IsColumnNull("ContratoCEF_vrec") Then
-                SetColumnNull("ContratoCEF_vrec")
-            Else
+            If Not IsColumnNull("ContratoCEF_vrec") Then
                 objInfo.ContratoCEF_vrec = Me.ContratoCEF_vrec
 
             End If
@@ -427,23 +335,17 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.ValProvisaoLongoCessao_vrec = Me.ValProvisaoLongoCessao_vrec
 
-            If IsColumnNull("CapProvisaoCurtoBaixa_vrec") Then
-                SetColumnNull("CapProvisaoCurtoBaixa_vrec")
-            Else
+            If Not IsColumnNull("CapProvisaoCurtoBaixa_vrec") Then
                 objInfo.CapProvisaoCurtoBaixa_vrec = Me.CapProvisaoCurtoBaixa_vrec
 
             End If
 
-            If IsColumnNull("CapProvisaoLongoBaixa_vrec") Then
-                SetColumnNull("CapProvisaoLongoBaixa_vrec")
-            Else
+            If Not IsColumnNull("CapProvisaoLongoBaixa_vrec") Then
                 objInfo.CapProvisaoLongoBaixa_vrec = Me.CapProvisaoLongoBaixa_vrec
 
             End If
 
-            If IsColumnNull("HistLancBaixaProvisao_vrec") Then
-                SetColumnNull("HistLancBaixaProvisao_vrec")
-            Else
+            If Not IsColumnNull("HistLancBaixaProvisao_vrec") Then
                 objInfo.HistLancBaixaProvisao_vrec = Me.HistLancBaixaProvisao_vrec
 
             End If
@@ -462,16 +364,12 @@ Partial Public MustInherit Class _VendasRecebidas
 
             objInfo.RET_vrec = Me.RET_vrec
 
-            If IsColumnNull("NumRet_vrec") Then
-                SetColumnNull("NumRet_vrec")
-            Else
+            If Not IsColumnNull("NumRet_vrec") Then
                 objInfo.NumRet_vrec = Me.NumRet_vrec
 
             End If
 
-            If IsColumnNull("NumCsf_vrec") Then
-                SetColumnNull("NumCsf_vrec")
-            Else
+            If Not IsColumnNull("NumCsf_vrec") Then
                 objInfo.NumCsf_vrec = Me.NumCsf_vrec
 
             End If

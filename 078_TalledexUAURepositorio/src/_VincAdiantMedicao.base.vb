@@ -1388,9 +1388,7 @@ Public MustInherit Class _VincAdiantMedicao
 				obj.NumAdiant_AdMed = NumAdiant_AdMed
 				obj.CodMed_AdMed = CodMed_AdMed
 				obj.Valor_AdMed = Valor_AdMed
-					If Me.IsColumnNull("CodMedOrigem_AdMed") Then
-					Me.SetColumnNull("CodMedOrigem_AdMed")
-					Else
+					If Not Me.IsColumnNull("CodMedOrigem_AdMed") Then
 						obj.CodMedOrigem_AdMed = CodMedOrigem_AdMed
 					End If   
 			

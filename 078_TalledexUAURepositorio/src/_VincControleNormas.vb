@@ -1052,15 +1052,11 @@ Public MustInherit Class _VincControleNormas
 			
 			' A null string column leaves the matching info field unassigned rather than
 			' setting it to an empty string.
-			If MyBase.IsColumnNull("CodComposicoes_vnt") Then
-				MyBase.SetColumnNull("CodComposicoes_vnt")
-			Else
+			If Not MyBase.IsColumnNull("CodComposicoes_vnt") Then
                    Obj.CodComposicoes_vnt = Me.CodComposicoes_vnt 
                End If
 			
-			If MyBase.IsColumnNull("CodInsumo_vnt") Then
-				MyBase.SetColumnNull("CodInsumo_vnt")
-			Else
+			If Not MyBase.IsColumnNull("CodInsumo_vnt") Then
                    Obj.CodInsumo_vnt = Me.CodInsumo_vnt 
                End If
 			

@@ -970,9 +970,7 @@ Public MustInherit Class _VincDesViab
 
 			objVincDesViabInfo.Num_vdv = Me.Num_vdv
 
-			If Me.IsColumnNull(ColumnNames.CategVinc_vdv) Then
-				Me.SetColumnNull(ColumnNames.CategVinc_vdv)
-			Else
+			If Not Me.IsColumnNull(ColumnNames.CategVinc_vdv) Then
 				objVincDesViabInfo.CategVinc_vdv = Me.CategVinc_vdv
 			End If
 

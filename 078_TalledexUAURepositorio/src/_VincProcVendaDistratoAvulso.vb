@@ -1376,29 +1376,21 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
 
             ' NULL optional columns leave the matching info field unset rather than copying a
             ' value into it.
-            If Me.IsColumnNull(ColumnNames.EmpresaVen_vpvd) Then
-                Me.SetColumnNull(ColumnNames.EmpresaVen_vpvd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaVen_vpvd) Then
                 objVincProcVendaDistratoAvulsoInfo.EmpresaVen_vpvd = Me.EmpresaVen_vpvd
             End If
 
-            If Me.IsColumnNull(ColumnNames.ObraVen_vpvd) Then
-                Me.SetColumnNull(ColumnNames.ObraVen_vpvd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraVen_vpvd) Then
                 objVincProcVendaDistratoAvulsoInfo.ObraVen_vpvd = Me.ObraVen_vpvd
             End If
 
             objVincProcVendaDistratoAvulsoInfo.NumVen_Vpv = Me.NumVen_Vpv
 
-            If Me.IsColumnNull(ColumnNames.EmpresaProc_vpvd) Then
-                Me.SetColumnNull(ColumnNames.EmpresaProc_vpvd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaProc_vpvd) Then
                 objVincProcVendaDistratoAvulsoInfo.EmpresaProc_vpvd = Me.EmpresaProc_vpvd
             End If
 
-            If Me.IsColumnNull(ColumnNames.ObraProc_vpvd) Then
-                Me.SetColumnNull(ColumnNames.ObraProc_vpvd)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraProc_vpvd) Then
                 objVincProcVendaDistratoAvulsoInfo.ObraProc_vpvd = Me.ObraProc_vpvd
             End If
 

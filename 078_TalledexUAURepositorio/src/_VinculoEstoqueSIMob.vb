@@ -2994,54 +2994,34 @@ Public MustInherit Class _VinculoEstoqueSIMob
             objVinculoEstoqueSI.CasasDecItemReq_reitensSi = Me.CasasDecItemReq_reitensSi
             ' When the row holds null for this column, nothing is assigned to the info object
             ' for it.
-            If(Me.IsColumnNull("CategoriaInsumo_reitensSi")) Then
-                Me.SetColumnNull("CategoriaInsumo_reitensSi")
-            Else
+            If Not Me.IsColumnNull("CategoriaInsumo_reitensSi") Then
                 objVinculoEstoqueSI.CategoriaInsumo_reitensSi = Me.CategoriaInsumo_reitensSi
             End If
-            If(Me.IsColumnNull("DescCategInsumo_reitensSi")) Then
-                Me.SetColumnNull("DescCategInsumo_reitensSi")
-            Else
+            If Not Me.IsColumnNull("DescCategInsumo_reitensSi") Then
                 objVinculoEstoqueSI.DescCategInsumo_reitensSi = Me.DescCategInsumo_reitensSi
             End If
-            If(Me.IsColumnNull("CodContrato_reitensSi")) Then
-                Me.SetColumnNull("CodContrato_reitensSi")
-            Else
+            If Not Me.IsColumnNull("CodContrato_reitensSi") Then
                 objVinculoEstoqueSI.CodContrato_reitensSi = Me.CodContrato_reitensSi
             End If
-            If(Me.IsColumnNull("Item_reitensSi")) Then
-                Me.SetColumnNull("Item_reitensSi")
-            Else
+            If Not Me.IsColumnNull("Item_reitensSi") Then
                 objVinculoEstoqueSI.Item_reitensSi = Me.Item_reitensSi
             End If
-            If(Me.IsColumnNull("MesReferencia_reitensSi")) Then
-                Me.SetColumnNull("MesReferencia_reitensSi")
-            Else
+            If Not Me.IsColumnNull("MesReferencia_reitensSi") Then
                 objVinculoEstoqueSI.MesReferencia_reitensSi = Me.MesReferencia_reitensSi
             End If
-            If(Me.IsColumnNull("NumeroItemContrato_reitensSi")) Then
-                Me.SetColumnNull("NumeroItemContrato_reitensSi")
-            Else
+            If Not Me.IsColumnNull("NumeroItemContrato_reitensSi") Then
                 objVinculoEstoqueSI.NumeroItemContrato_reitensSi = Me.NumeroItemContrato_reitensSi
             End If
-            If(Me.IsColumnNull("Produto_reitensSi")) Then
-                Me.SetColumnNull("Produto_reitensSi")
-            Else
+            If Not Me.IsColumnNull("Produto_reitensSi") Then
                 objVinculoEstoqueSI.Produto_reitensSi = Me.Produto_reitensSi
             End If
-            If(Me.IsColumnNull("DescProduto_reitensSi")) Then
-                Me.SetColumnNull("DescProduto_reitensSi")
-            Else
+            If Not Me.IsColumnNull("DescProduto_reitensSi") Then
                 objVinculoEstoqueSI.DescProduto_reitensSi = Me.DescProduto_reitensSi
             End If
-            If(Me.IsColumnNull("Servico_reitensSi")) Then
-                Me.SetColumnNull("Servico_reitensSi")
-            Else
+            If Not Me.IsColumnNull("Servico_reitensSi") Then
                 objVinculoEstoqueSI.Servico_reitensSi = Me.Servico_reitensSi
             End If
-            If(Me.IsColumnNull("DescServico_reitensSi")) Then
-                Me.SetColumnNull("DescServico_reitensSi")
-            Else
+            If Not Me.IsColumnNull("DescServico_reitensSi") Then
                 objVinculoEstoqueSI.DescServico_reitensSi = Me.DescServico_reitensSi
             End If
             ' Copied without a null check, like the columns before CategoriaInsumo_reitensSi.

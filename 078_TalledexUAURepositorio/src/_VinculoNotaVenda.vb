@@ -1304,14 +1304,10 @@ Public MustInherit Class _VinculoNotaVenda
             objVinculoNotaVendaInfo.ObraVen_Vnv = ObraVen_Vnv
             ' A null column is left unset in the info object, so the info keeps reporting it
             ' as null.
-            If Me.IsColumnNull(ColumnNames.User_Vnv) Then
-                Me.SetColumnNull(ColumnNames.User_Vnv)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.User_Vnv) Then
                 objVinculoNotaVendaInfo.User_Vnv = User_Vnv
             End If
-            If Me.IsColumnNull(ColumnNames.Data_Vnv) Then
-                Me.SetColumnNull(ColumnNames.Data_Vnv)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Data_Vnv) Then
                 objVinculoNotaVendaInfo.Data_Vnv = Data_Vnv
             End If
             objVinculoNotaVendaInfo.NumNf_Vnv = NumNf_Vnv

@@ -1415,19 +1415,13 @@ Public MustInherit Class _Volta
 
 			' A null column is left unset on the Info, so the Info's own null tracking reports
 			' it as null.
-			If Me.IsColumnNull("Quem_vo") Then
-                   Me.SetColumnNull("Quem_vo")
-               Else
+			If Not Me.IsColumnNull("Quem_vo") Then
               		InfoData.Quem_vo = Quem_vo
                End If
-			If Me.IsColumnNull("Data_vo") Then
-                   Me.SetColumnNull("Data_vo")
-               Else
+			If Not Me.IsColumnNull("Data_vo") Then
               		InfoData.Data_vo = Data_vo
                End If
-			If Me.IsColumnNull("Status_vo") Then
-                   Me.SetColumnNull("Status_vo")
-               Else
+			If Not Me.IsColumnNull("Status_vo") Then
               		InfoData.Status_vo = Status_vo
                End If
 			InfoData.TransfQtde_vo = TransfQtde_vo 

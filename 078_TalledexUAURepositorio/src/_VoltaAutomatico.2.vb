@@ -233,21 +233,15 @@ Partial Public Class _VoltaAutomatico
 
             objVoltaAutomaticoInfo.Num_va = Num_va
 
-            If IsColumnNull("Empresa_va") Then
-	   SetColumnNull("Empresa_va")
-Else
+            If Not IsColumnNull("Empresa_va") Then
                objVoltaAutomaticoInfo.Empresa_va = Empresa_va
 End If
 
-If IsColumnNull("Obra_va") Then
-	   SetColumnNull("Obra_va")
-Else
+If Not IsColumnNull("Obra_va") Then
                objVoltaAutomaticoInfo.Obra_va = Obra_va
 End If
 
-If IsColumnNull("CodGrupoObr_va") Then
-	   SetColumnNull("CodGrupoObr_va")
-Else
+If Not IsColumnNull("CodGrupoObr_va") Then
                objVoltaAutomaticoInfo.CodGrupoObr_va = CodGrupoObr_va
 End If
 
@@ -271,15 +265,11 @@ End If
 
             objVoltaAutomaticoInfo.TipoFechamento_va = TipoFechamento_va
 
-If IsColumnNull("MesReferencia_va") Then
-	   SetColumnNull("MesReferencia_va")
-Else
+If Not IsColumnNull("MesReferencia_va") Then
                objVoltaAutomaticoInfo.MesReferencia_va = MesReferencia_va
 End If
 
-If IsColumnNull("PeriodoTransfSaldoSI_va") Then
-	   SetColumnNull("PeriodoTransfSaldoSI_va")
-Else
+If Not IsColumnNull("PeriodoTransfSaldoSI_va") Then
                objVoltaAutomaticoInfo.PeriodoTransfSaldoSI_va = PeriodoTransfSaldoSI_va
 End If
 

@@ -1133,26 +1133,17 @@ Public MustInherit Class _VoltaLogExecucao
             objVoltaLogExecucaoInfo.Obra_vle = Me.Obra_vle
             objVoltaLogExecucaoInfo.Mes_vle = Me.Mes_vle
             objVoltaLogExecucaoInfo.Num_vle = Me.Num_vle
-            ' For a null column the returned object keeps its default value. SetColumnNull here
-            ' acts on this entity's row, not on the returned object.
-            If MyBase.IsColumnNull(ColumnNames.Tipo_vle) Then
-                MyBase.SetColumnNull(ColumnNames.Tipo_vle)
-            Else
+            ' For a null column the returned object keeps its default value.
+            If Not MyBase.IsColumnNull(ColumnNames.Tipo_vle) Then
                 objVoltaLogExecucaoInfo.Tipo_vle = Me.Tipo_vle
             End If
-            If MyBase.IsColumnNull(ColumnNames.Log_vle) Then
-                MyBase.SetColumnNull(ColumnNames.Log_vle)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.Log_vle) Then
                 objVoltaLogExecucaoInfo.Log_vle = Me.Log_vle
             End If
-            If MyBase.IsColumnNull(ColumnNames.DataExecucao_vle) Then
-                MyBase.SetColumnNull(ColumnNames.DataExecucao_vle)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.DataExecucao_vle) Then
                 objVoltaLogExecucaoInfo.DataExecucao_vle = Me.DataExecucao_vle
             End If
-            If MyBase.IsColumnNull(ColumnNames.LogErro_vle) Then
-                MyBase.SetColumnNull(ColumnNames.LogErro_vle)
-            Else
+            If Not MyBase.IsColumnNull(ColumnNames.LogErro_vle) Then
                 objVoltaLogExecucaoInfo.LogErro_vle = Me.LogErro_vle
             End If
         End If

@@ -1465,118 +1465,77 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
             ' AddNew.
             objVwContab_AdiantamentoLiquidoInfo.Liquido = Me.Liquido
             objVwContab_AdiantamentoLiquidoInfo.EmpresaLot = Me.EmpresaLot
-            ' For a null column the info property keeps its default value. The SetColumnNull call
-            ' here targets this entity's own column, which is already null.
-            If MyBase.IsColumnNull("EmpresaContab") Then
-                MyBase.SetColumnNull("EmpresaContab")
-            Else
+            ' For a null column the info property keeps its default value.
+            If Not MyBase.IsColumnNull("EmpresaContab") Then
                 objVwContab_AdiantamentoLiquidoInfo.EmpresaContab = Me.EmpresaContab
             End If
-            If MyBase.IsColumnNull("EmpresaPagamento") Then
-                MyBase.SetColumnNull("EmpresaPagamento")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaPagamento") Then
                 objVwContab_AdiantamentoLiquidoInfo.EmpresaPagamento = Me.EmpresaPagamento
             End If
-            If MyBase.IsColumnNull("EmpresaProc") Then
-                MyBase.SetColumnNull("EmpresaProc")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaProc") Then
                 objVwContab_AdiantamentoLiquidoInfo.EmpresaProc = Me.EmpresaProc
             End If
             objVwContab_AdiantamentoLiquidoInfo.ObraLot = Me.ObraLot
-            If MyBase.IsColumnNull("ObraContab") Then
-                MyBase.SetColumnNull("ObraContab")
-            Else
+            If Not MyBase.IsColumnNull("ObraContab") Then
                 objVwContab_AdiantamentoLiquidoInfo.ObraContab = Me.ObraContab
             End If
-            If MyBase.IsColumnNull("ObraPagamento") Then
-                MyBase.SetColumnNull("ObraPagamento")
-            Else
+            If Not MyBase.IsColumnNull("ObraPagamento") Then
                 objVwContab_AdiantamentoLiquidoInfo.ObraPagamento = Me.ObraPagamento
             End If
-            If MyBase.IsColumnNull("ObraProc") Then
-                MyBase.SetColumnNull("ObraProc")
-            Else
+            If Not MyBase.IsColumnNull("ObraProc") Then
                 objVwContab_AdiantamentoLiquidoInfo.ObraProc = Me.ObraProc
             End If
             objVwContab_AdiantamentoLiquidoInfo.DataFolha = Me.DataFolha
             objVwContab_AdiantamentoLiquidoInfo.TipoFolha = Me.TipoFolha
             objVwContab_AdiantamentoLiquidoInfo.Valor = Me.Valor
             objVwContab_AdiantamentoLiquidoInfo.Valor_Pag = Me.Valor_Pag
-            If MyBase.IsColumnNull("CAP") Then
-                MyBase.SetColumnNull("CAP")
-            Else
+            If Not MyBase.IsColumnNull("CAP") Then
                 objVwContab_AdiantamentoLiquidoInfo.CAP = Me.CAP
             End If
-            If MyBase.IsColumnNull("Tipo_PD") Then
-                MyBase.SetColumnNull("Tipo_PD")
-            Else
+            If Not MyBase.IsColumnNull("Tipo_PD") Then
                 objVwContab_AdiantamentoLiquidoInfo.Tipo_PD = Me.Tipo_PD
             End If
-            If MyBase.IsColumnNull("Retencao_PD") Then
-                MyBase.SetColumnNull("Retencao_PD")
-            Else
+            If Not MyBase.IsColumnNull("Retencao_PD") Then
                 objVwContab_AdiantamentoLiquidoInfo.Retencao_PD = Me.Retencao_PD
             End If
-            If MyBase.IsColumnNull("CodProvDesc") Then
-                MyBase.SetColumnNull("CodProvDesc")
-            Else
+            If Not MyBase.IsColumnNull("CodProvDesc") Then
                 objVwContab_AdiantamentoLiquidoInfo.CodProvDesc = Me.CodProvDesc
             End If
-            If MyBase.IsColumnNull("NumProc") Then
-                MyBase.SetColumnNull("NumProc")
-            Else
+            If Not MyBase.IsColumnNull("NumProc") Then
                 objVwContab_AdiantamentoLiquidoInfo.NumProc = Me.NumProc
             End If
             objVwContab_AdiantamentoLiquidoInfo.Cod_pes = Me.Cod_pes
-            If MyBase.IsColumnNull("Nome_pes") Then
-                MyBase.SetColumnNull("Nome_pes")
-            Else
+            If Not MyBase.IsColumnNull("Nome_pes") Then
                 objVwContab_AdiantamentoLiquidoInfo.Nome_pes = Me.Nome_pes
             End If
             objVwContab_AdiantamentoLiquidoInfo.Reintegrado = Me.Reintegrado
             objVwContab_AdiantamentoLiquidoInfo.Tipo = Me.Tipo
             objVwContab_AdiantamentoLiquidoInfo.Ord = Me.Ord
-            If MyBase.IsColumnNull("DescCap") Then
-                MyBase.SetColumnNull("DescCap")
-            Else
+            If Not MyBase.IsColumnNull("DescCap") Then
                 objVwContab_AdiantamentoLiquidoInfo.DescCap = Me.DescCap
             End If
-            If MyBase.IsColumnNull("DataPgto") Then
-                MyBase.SetColumnNull("DataPgto")
-            Else
+            If Not MyBase.IsColumnNull("DataPgto") Then
                 objVwContab_AdiantamentoLiquidoInfo.DataPgto = Me.DataPgto
             End If
             objVwContab_AdiantamentoLiquidoInfo.NumCapRH = Me.NumCapRH
             objVwContab_AdiantamentoLiquidoInfo.NumResFer = Me.NumResFer
-            If MyBase.IsColumnNull("DataAnoAqFerias") Then
-                MyBase.SetColumnNull("DataAnoAqFerias")
-            Else
+            If Not MyBase.IsColumnNull("DataAnoAqFerias") Then
                 objVwContab_AdiantamentoLiquidoInfo.DataAnoAqFerias = Me.DataAnoAqFerias
             End If
-            If MyBase.IsColumnNull("DataRetorno") Then
-                MyBase.SetColumnNull("DataRetorno")
-            Else
+            If Not MyBase.IsColumnNull("DataRetorno") Then
                 objVwContab_AdiantamentoLiquidoInfo.DataRetorno = Me.DataRetorno
             End If
-            If MyBase.IsColumnNull("NumReintegracao") Then
-                MyBase.SetColumnNull("NumReintegracao")
-            Else
+            If Not MyBase.IsColumnNull("NumReintegracao") Then
                 objVwContab_AdiantamentoLiquidoInfo.NumReintegracao = Me.NumReintegracao
             End If
-            If MyBase.IsColumnNull("DataRescisao") Then
-                MyBase.SetColumnNull("DataRescisao")
-            Else
+            If Not MyBase.IsColumnNull("DataRescisao") Then
                 objVwContab_AdiantamentoLiquidoInfo.DataRescisao = Me.DataRescisao
             End If
             objVwContab_AdiantamentoLiquidoInfo.ContabilizaPagadora_CapEmp = Me.ContabilizaPagadora_CapEmp
-            If MyBase.IsColumnNull("Tipo_RatRes") Then
-                MyBase.SetColumnNull("Tipo_RatRes")
-            Else
+            If Not MyBase.IsColumnNull("Tipo_RatRes") Then
                 objVwContab_AdiantamentoLiquidoInfo.Tipo_RatRes = Me.Tipo_RatRes
             End If
-            If MyBase.IsColumnNull("Complementar_Res") Then
-                MyBase.SetColumnNull("Complementar_Res")
-            Else
+            If Not MyBase.IsColumnNull("Complementar_Res") Then
                 objVwContab_AdiantamentoLiquidoInfo.Complementar_Res = Me.Complementar_Res
             End If
 

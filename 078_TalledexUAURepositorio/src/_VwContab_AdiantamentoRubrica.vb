@@ -2043,57 +2043,40 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 			If not Me.DefaultView.EOF = True AndAlso not Me.DefaultView.BOF = True Then
 				objVwContab_AdiantamentoRubricaInfo.Liquido = Liquido
 				objVwContab_AdiantamentoRubricaInfo.EmpresaLot = EmpresaLot
-			' For a null column the info property is left unset. The column is already null, so
-			' SetColumnNull leaves the row as it was.
-			If IsColumnNull("EmpresaContab") Then
-				SetColumnNull("EmpresaContab")
-			Else
+			' For a null column the info property is left unset.
+			If Not IsColumnNull("EmpresaContab") Then
 				objVwContab_AdiantamentoRubricaInfo.EmpresaContab = EmpresaContab
 			End If
     		
-			If IsColumnNull("EmpresaPagamento") Then
-				SetColumnNull("EmpresaPagamento")
-			Else
+			If Not IsColumnNull("EmpresaPagamento") Then
 				objVwContab_AdiantamentoRubricaInfo.EmpresaPagamento = EmpresaPagamento
 			End If
     		
-			If IsColumnNull("EmpresaProc") Then
-				SetColumnNull("EmpresaProc")
-			Else
+			If Not IsColumnNull("EmpresaProc") Then
 				objVwContab_AdiantamentoRubricaInfo.EmpresaProc = EmpresaProc
 			End If
     		
 				objVwContab_AdiantamentoRubricaInfo.ObraLot = ObraLot
-			If IsColumnNull("ObraContab") Then
-				SetColumnNull("ObraContab")
-			Else
+			If Not IsColumnNull("ObraContab") Then
 				objVwContab_AdiantamentoRubricaInfo.ObraContab = ObraContab
 			End If
     		
-			If IsColumnNull("ObraPagamento") Then
-				SetColumnNull("ObraPagamento")
-			Else
+			If Not IsColumnNull("ObraPagamento") Then
 				objVwContab_AdiantamentoRubricaInfo.ObraPagamento = ObraPagamento
 			End If
     		
-			If IsColumnNull("ObraProc") Then
-				SetColumnNull("ObraProc")
-			Else
+			If Not IsColumnNull("ObraProc") Then
 				objVwContab_AdiantamentoRubricaInfo.ObraProc = ObraProc
 			End If
     		
 				' Columns without a null check are read straight from the typed getters.
 				objVwContab_AdiantamentoRubricaInfo.DataFolha = DataFolha
 				objVwContab_AdiantamentoRubricaInfo.TipoFolha = TipoFolha
-			If IsColumnNull("Valor") Then
-				SetColumnNull("Valor")
-			Else
+			If Not IsColumnNull("Valor") Then
 				objVwContab_AdiantamentoRubricaInfo.Valor = Valor
 			End If
     		
-			If IsColumnNull("Valor_Pag") Then
-				SetColumnNull("Valor_Pag")
-			Else
+			If Not IsColumnNull("Valor_Pag") Then
 				objVwContab_AdiantamentoRubricaInfo.Valor_Pag = Valor_Pag
 			End If
     		
@@ -2101,76 +2084,54 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 				objVwContab_AdiantamentoRubricaInfo.Tipo_PD = Tipo_PD
 				objVwContab_AdiantamentoRubricaInfo.Retencao_PD = Retencao_PD
 				objVwContab_AdiantamentoRubricaInfo.CodProvDesc = CodProvDesc
-			If IsColumnNull("NumProc") Then
-				SetColumnNull("NumProc")
-			Else
+			If Not IsColumnNull("NumProc") Then
 				objVwContab_AdiantamentoRubricaInfo.NumProc = NumProc
 			End If
     		
-			If IsColumnNull("NumProcPDC") Then
-				SetColumnNull("NumProcPDC")
-			Else
+			If Not IsColumnNull("NumProcPDC") Then
 				objVwContab_AdiantamentoRubricaInfo.NumProcPDC = NumProcPDC
 			End If
     		
 				objVwContab_AdiantamentoRubricaInfo.Cod_pes = Cod_pes
-			If IsColumnNull("Nome_pes") Then
-				SetColumnNull("Nome_pes")
-			Else
+			If Not IsColumnNull("Nome_pes") Then
 				objVwContab_AdiantamentoRubricaInfo.Nome_pes = Nome_pes
 			End If
     		
 				objVwContab_AdiantamentoRubricaInfo.Reintegrado = Reintegrado
 				objVwContab_AdiantamentoRubricaInfo.Tipo = Tipo
 				objVwContab_AdiantamentoRubricaInfo.Ord = Ord
-			If IsColumnNull("DescCap") Then
-				SetColumnNull("DescCap")
-			Else
+			If Not IsColumnNull("DescCap") Then
 				objVwContab_AdiantamentoRubricaInfo.DescCap = DescCap
 			End If
     		
-			If IsColumnNull("DataPgto") Then
-				SetColumnNull("DataPgto")
-			Else
+			If Not IsColumnNull("DataPgto") Then
 				objVwContab_AdiantamentoRubricaInfo.DataPgto = DataPgto
 			End If
     		
 				objVwContab_AdiantamentoRubricaInfo.NumCapRH = NumCapRH
 				objVwContab_AdiantamentoRubricaInfo.NumResFer = NumResFer
-			If IsColumnNull("DataAnoAqFerias") Then
-				SetColumnNull("DataAnoAqFerias")
-			Else
+			If Not IsColumnNull("DataAnoAqFerias") Then
 				objVwContab_AdiantamentoRubricaInfo.DataAnoAqFerias = DataAnoAqFerias
 			End If
     		
-			If IsColumnNull("DataRetorno") Then
-				SetColumnNull("DataRetorno")
-			Else
+			If Not IsColumnNull("DataRetorno") Then
 				objVwContab_AdiantamentoRubricaInfo.DataRetorno = DataRetorno
 			End If
     		
-			If IsColumnNull("NumReintegracao") Then
-				SetColumnNull("NumReintegracao")
-			Else
+			If Not IsColumnNull("NumReintegracao") Then
 				objVwContab_AdiantamentoRubricaInfo.NumReintegracao = NumReintegracao
 			End If
     		
-			If IsColumnNull("DataRescisao") Then
-				SetColumnNull("DataRescisao")
-			Else
+			If Not IsColumnNull("DataRescisao") Then
 				objVwContab_AdiantamentoRubricaInfo.DataRescisao = DataRescisao
 			End If
     		
 				objVwContab_AdiantamentoRubricaInfo.ContabilizaPagadora_CapEmp = ContabilizaPagadora_CapEmp
-			If IsColumnNull("Tipo_RatRes") Then
-				SetColumnNull("Tipo_RatRes")
-			Else
+			If Not IsColumnNull("Tipo_RatRes") Then
 				objVwContab_AdiantamentoRubricaInfo.Tipo_RatRes = Tipo_RatRes
 			End If
     		
-			If IsColumnNull("Complementar_Res") Then
-				SetColumnNull("Complementar_Res")
-			Else
+			If Not IsColumnNull("Complementar_Res") Then
 				objVwContab_AdiantamentoRubricaInfo.Complementar_Res = Complementar_Res
 			End If
     		

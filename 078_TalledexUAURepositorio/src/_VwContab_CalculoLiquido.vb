@@ -3711,53 +3711,36 @@ Public MustInherit Class _VwContab_CalculoLiquido
 			objVwContab_CalculoLiquidoInfo.Liquido = Me.Liquido
 			
 			' Nullable columns that are null in the row are not assigned on the Info, so it
-			' keeps whatever value its constructor gave. The SetColumnNull call targets this
-			' entity's row, not the Info.
-			If IsColumnNull("EmpresaLot") Then
-				MyBase.SetColumnNull("EmpresaLot")
-			Else
+			' keeps whatever value its constructor gave.
+			If Not IsColumnNull("EmpresaLot") Then
 				objVwContab_CalculoLiquidoInfo.EmpresaLot = Me.EmpresaLot
 			End If
 			            
-			If IsColumnNull("EmpresaContab") Then
-				MyBase.SetColumnNull("EmpresaContab")
-			Else
+			If Not IsColumnNull("EmpresaContab") Then
 				objVwContab_CalculoLiquidoInfo.EmpresaContab = Me.EmpresaContab
 			End If
 			            
-			If IsColumnNull("EmpresaPagamento") Then
-				MyBase.SetColumnNull("EmpresaPagamento")
-			Else
+			If Not IsColumnNull("EmpresaPagamento") Then
 				objVwContab_CalculoLiquidoInfo.EmpresaPagamento = Me.EmpresaPagamento
 			End If
 			            
-			If IsColumnNull("EmpresaProc") Then
-				MyBase.SetColumnNull("EmpresaProc")
-			Else
+			If Not IsColumnNull("EmpresaProc") Then
 				objVwContab_CalculoLiquidoInfo.EmpresaProc = Me.EmpresaProc
 			End If
 			            
-			If IsColumnNull("ObraLot") Then
-				MyBase.SetColumnNull("ObraLot")
-			Else
+			If Not IsColumnNull("ObraLot") Then
 				objVwContab_CalculoLiquidoInfo.ObraLot = Me.ObraLot
 			End If
 			            
-			If IsColumnNull("ObraContab") Then
-				MyBase.SetColumnNull("ObraContab")
-			Else
+			If Not IsColumnNull("ObraContab") Then
 				objVwContab_CalculoLiquidoInfo.ObraContab = Me.ObraContab
 			End If
 			            
-			If IsColumnNull("ObraPagamento") Then
-				MyBase.SetColumnNull("ObraPagamento")
-			Else
+			If Not IsColumnNull("ObraPagamento") Then
 				objVwContab_CalculoLiquidoInfo.ObraPagamento = Me.ObraPagamento
 			End If
 			            
-			If IsColumnNull("ObraProc") Then
-				MyBase.SetColumnNull("ObraProc")
-			Else
+			If Not IsColumnNull("ObraProc") Then
 				objVwContab_CalculoLiquidoInfo.ObraProc = Me.ObraProc
 			End If
 			            
@@ -3765,53 +3748,37 @@ Public MustInherit Class _VwContab_CalculoLiquido
 			
 			objVwContab_CalculoLiquidoInfo.TipoFolha = Me.TipoFolha
 			
-			If IsColumnNull("Valor") Then
-				MyBase.SetColumnNull("Valor")
-			Else
+			If Not IsColumnNull("Valor") Then
 				objVwContab_CalculoLiquidoInfo.Valor = Me.Valor
 			End If
 			            
-			If IsColumnNull("Valor_Pag") Then
-				MyBase.SetColumnNull("Valor_Pag")
-			Else
+			If Not IsColumnNull("Valor_Pag") Then
 				objVwContab_CalculoLiquidoInfo.Valor_Pag = Me.Valor_Pag
 			End If
 			            
-			If IsColumnNull("CAP") Then
-				MyBase.SetColumnNull("CAP")
-			Else
+			If Not IsColumnNull("CAP") Then
 				objVwContab_CalculoLiquidoInfo.CAP = Me.CAP
 			End If
 			            
-			If IsColumnNull("Tipo_PD") Then
-				MyBase.SetColumnNull("Tipo_PD")
-			Else
+			If Not IsColumnNull("Tipo_PD") Then
 				objVwContab_CalculoLiquidoInfo.Tipo_PD = Me.Tipo_PD
 			End If
 			            
-			If IsColumnNull("Retencao_PD") Then
-				MyBase.SetColumnNull("Retencao_PD")
-			Else
+			If Not IsColumnNull("Retencao_PD") Then
 				objVwContab_CalculoLiquidoInfo.Retencao_PD = Me.Retencao_PD
 			End If
 			            
-			If IsColumnNull("CodProvDesc") Then
-				MyBase.SetColumnNull("CodProvDesc")
-			Else
+			If Not IsColumnNull("CodProvDesc") Then
 				objVwContab_CalculoLiquidoInfo.CodProvDesc = Me.CodProvDesc
 			End If
 			            
-			If IsColumnNull("NumProc") Then
-				MyBase.SetColumnNull("NumProc")
-			Else
+			If Not IsColumnNull("NumProc") Then
 				objVwContab_CalculoLiquidoInfo.NumProc = Me.NumProc
 			End If
 			            
 			objVwContab_CalculoLiquidoInfo.Cod_pes = Me.Cod_pes
 			
-			If IsColumnNull("Nome_pes") Then
-				MyBase.SetColumnNull("Nome_pes")
-			Else
+			If Not IsColumnNull("Nome_pes") Then
 				objVwContab_CalculoLiquidoInfo.Nome_pes = Me.Nome_pes
 			End If
 			            
@@ -3821,15 +3788,11 @@ Public MustInherit Class _VwContab_CalculoLiquido
 			
 			objVwContab_CalculoLiquidoInfo.Ord = Me.Ord
 			
-			If IsColumnNull("DescCap") Then
-				MyBase.SetColumnNull("DescCap")
-			Else
+			If Not IsColumnNull("DescCap") Then
 				objVwContab_CalculoLiquidoInfo.DescCap = Me.DescCap
 			End If
 			            
-			If IsColumnNull("DataPgto") Then
-				MyBase.SetColumnNull("DataPgto")
-			Else
+			If Not IsColumnNull("DataPgto") Then
 				objVwContab_CalculoLiquidoInfo.DataPgto = Me.DataPgto
 			End If
 			            
@@ -3837,41 +3800,29 @@ Public MustInherit Class _VwContab_CalculoLiquido
 			
 			objVwContab_CalculoLiquidoInfo.NumResFer = Me.NumResFer
 			
-			If IsColumnNull("DataAnoAqFerias") Then
-				MyBase.SetColumnNull("DataAnoAqFerias")
-			Else
+			If Not IsColumnNull("DataAnoAqFerias") Then
 				objVwContab_CalculoLiquidoInfo.DataAnoAqFerias = Me.DataAnoAqFerias
 			End If
 			            
-			If IsColumnNull("DataRetorno") Then
-				MyBase.SetColumnNull("DataRetorno")
-			Else
+			If Not IsColumnNull("DataRetorno") Then
 				objVwContab_CalculoLiquidoInfo.DataRetorno = Me.DataRetorno
 			End If
 			            
-			If IsColumnNull("NumReintegracao") Then
-				MyBase.SetColumnNull("NumReintegracao")
-			Else
+			If Not IsColumnNull("NumReintegracao") Then
 				objVwContab_CalculoLiquidoInfo.NumReintegracao = Me.NumReintegracao
 			End If
 			            
-			If IsColumnNull("DataRescisao") Then
-				MyBase.SetColumnNull("DataRescisao")
-			Else
+			If Not IsColumnNull("DataRescisao") Then
 				objVwContab_CalculoLiquidoInfo.DataRescisao = Me.DataRescisao
 			End If
 			            
 			objVwContab_CalculoLiquidoInfo.ContabilizaPagadora_CapEmp = Me.ContabilizaPagadora_CapEmp
 			
-			If IsColumnNull("Tipo_RatRes") Then
-				MyBase.SetColumnNull("Tipo_RatRes")
-			Else
+			If Not IsColumnNull("Tipo_RatRes") Then
 				objVwContab_CalculoLiquidoInfo.Tipo_RatRes = Me.Tipo_RatRes
 			End If
 			            
-			If IsColumnNull("Complementar_Res") Then
-				MyBase.SetColumnNull("Complementar_Res")
-			Else
+			If Not IsColumnNull("Complementar_Res") Then
 				objVwContab_CalculoLiquidoInfo.Complementar_Res = Me.Complementar_Res
 			End If
 			            

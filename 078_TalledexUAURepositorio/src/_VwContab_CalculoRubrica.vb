@@ -3840,9 +3840,8 @@ RestaurarPosicaoFiltro()
 
 #Region "Acerta Property"
     ''' <summary>
-    ''' Builds a new info object from the current row. In the null branches, SetColumnNull is
-    ''' called on this entity's own column, which IsColumnNull has just reported as null. The
-    ''' matching info field is then left unassigned.
+    ''' Builds a new info object from the current row. For a column that IsColumnNull reports
+    ''' as null, the matching info field is left unassigned.
     ''' </summary>
     Public Function GetInfoData() As VwContab_CalculoRubricaInfo
 
@@ -3860,92 +3859,60 @@ RestaurarPosicaoFiltro()
             myVwContab_CalculoRubricaInfo.Liquido = Liquido
             ' A null column leaves the info property unassigned; only non-null values are
             ' copied across.
-            If Me.IsColumnNull(ColumnNames.EmpresaLot) Then
-                Me.SetColumnNull(ColumnNames.EmpresaLot)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaLot) Then
                 myVwContab_CalculoRubricaInfo.EmpresaLot = EmpresaLot
             End If
-            If Me.IsColumnNull(ColumnNames.EmpresaContab) Then
-                Me.SetColumnNull(ColumnNames.EmpresaContab)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaContab) Then
                 myVwContab_CalculoRubricaInfo.EmpresaContab = EmpresaContab
             End If
-            If Me.IsColumnNull(ColumnNames.EmpresaPagamento) Then
-                Me.SetColumnNull(ColumnNames.EmpresaPagamento)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaPagamento) Then
                 myVwContab_CalculoRubricaInfo.EmpresaPagamento = EmpresaPagamento
             End If
-            If Me.IsColumnNull(ColumnNames.EmpresaProc) Then
-                Me.SetColumnNull(ColumnNames.EmpresaProc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaProc) Then
                 myVwContab_CalculoRubricaInfo.EmpresaProc = EmpresaProc
             End If
-            If Me.IsColumnNull(ColumnNames.ObraLot) Then
-                Me.SetColumnNull(ColumnNames.ObraLot)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraLot) Then
                 myVwContab_CalculoRubricaInfo.ObraLot = ObraLot
             End If
-            If Me.IsColumnNull(ColumnNames.ObraContab) Then
-                Me.SetColumnNull(ColumnNames.ObraContab)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraContab) Then
                 myVwContab_CalculoRubricaInfo.ObraContab = ObraContab
             End If
-            If Me.IsColumnNull(ColumnNames.ObraPagamento) Then
-                Me.SetColumnNull(ColumnNames.ObraPagamento)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraPagamento) Then
                 myVwContab_CalculoRubricaInfo.ObraPagamento = ObraPagamento
             End If
-            If Me.IsColumnNull(ColumnNames.ObraProc) Then
-                Me.SetColumnNull(ColumnNames.ObraProc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraProc) Then
                 myVwContab_CalculoRubricaInfo.ObraProc = ObraProc
             End If
-            If Me.IsColumnNull(ColumnNames.DataFolha) Then
-                Me.SetColumnNull(ColumnNames.DataFolha)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataFolha) Then
                 myVwContab_CalculoRubricaInfo.DataFolha = DataFolha
             End If
             
             myVwContab_CalculoRubricaInfo.TipoFolha = TipoFolha
-            If Me.IsColumnNull(ColumnNames.Valor) Then
-                Me.SetColumnNull(ColumnNames.Valor)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Valor) Then
                 myVwContab_CalculoRubricaInfo.Valor = Valor
             End If
-            If Me.IsColumnNull(ColumnNames.Valor_Pag) Then
-                Me.SetColumnNull(ColumnNames.Valor_Pag)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Valor_Pag) Then
                 myVwContab_CalculoRubricaInfo.Valor_Pag = Valor_Pag
             End If
-            If Me.IsColumnNull(ColumnNames.CAP) Then
-                Me.SetColumnNull(ColumnNames.CAP)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CAP) Then
                 myVwContab_CalculoRubricaInfo.CAP = CAP
             End If
-            If Me.IsColumnNull(ColumnNames.Tipo_PD) Then
-                Me.SetColumnNull(ColumnNames.Tipo_PD)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_PD) Then
                 myVwContab_CalculoRubricaInfo.Tipo_PD = Tipo_PD
             End If
             
             myVwContab_CalculoRubricaInfo.Retencao_PD = Retencao_PD
             
             myVwContab_CalculoRubricaInfo.CodProvDesc = CodProvDesc
-            If Me.IsColumnNull(ColumnNames.NumProc) Then
-                Me.SetColumnNull(ColumnNames.NumProc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumProc) Then
                 myVwContab_CalculoRubricaInfo.NumProc = NumProc
             End If
-            If Me.IsColumnNull(ColumnNames.NumProcPDC) Then
-                Me.SetColumnNull(ColumnNames.NumProcPDC)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumProcPDC) Then
                 myVwContab_CalculoRubricaInfo.NumProcPDC = NumProcPDC
             End If
             
             myVwContab_CalculoRubricaInfo.Cod_pes = Cod_pes
-            If Me.IsColumnNull(ColumnNames.Nome_pes) Then
-                Me.SetColumnNull(ColumnNames.Nome_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Nome_pes) Then
                 myVwContab_CalculoRubricaInfo.Nome_pes = Nome_pes
             End If
             
@@ -3954,50 +3921,34 @@ RestaurarPosicaoFiltro()
             myVwContab_CalculoRubricaInfo.Tipo = Tipo
             
             myVwContab_CalculoRubricaInfo.Ord = Ord
-            If Me.IsColumnNull(ColumnNames.DescCap) Then
-                Me.SetColumnNull(ColumnNames.DescCap)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DescCap) Then
                 myVwContab_CalculoRubricaInfo.DescCap = DescCap
             End If
-            If Me.IsColumnNull(ColumnNames.DataPgto) Then
-                Me.SetColumnNull(ColumnNames.DataPgto)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataPgto) Then
                 myVwContab_CalculoRubricaInfo.DataPgto = DataPgto
             End If
             
             myVwContab_CalculoRubricaInfo.NumCapRH = NumCapRH
             
             myVwContab_CalculoRubricaInfo.NumResFer = NumResFer
-            If Me.IsColumnNull(ColumnNames.DataAnoAqFerias) Then
-                Me.SetColumnNull(ColumnNames.DataAnoAqFerias)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataAnoAqFerias) Then
                 myVwContab_CalculoRubricaInfo.DataAnoAqFerias = DataAnoAqFerias
             End If
-            If Me.IsColumnNull(ColumnNames.DataRetorno) Then
-                Me.SetColumnNull(ColumnNames.DataRetorno)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataRetorno) Then
                 myVwContab_CalculoRubricaInfo.DataRetorno = DataRetorno
             End If
-            If Me.IsColumnNull(ColumnNames.NumReintegracao) Then
-                Me.SetColumnNull(ColumnNames.NumReintegracao)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumReintegracao) Then
                 myVwContab_CalculoRubricaInfo.NumReintegracao = NumReintegracao
             End If
-            If Me.IsColumnNull(ColumnNames.DataRescisao) Then
-                Me.SetColumnNull(ColumnNames.DataRescisao)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataRescisao) Then
                 myVwContab_CalculoRubricaInfo.DataRescisao = DataRescisao
             End If
             
             myVwContab_CalculoRubricaInfo.ContabilizaPagadora_CapEmp = ContabilizaPagadora_CapEmp
-            If Me.IsColumnNull(ColumnNames.Tipo_RatRes) Then
-                Me.SetColumnNull(ColumnNames.Tipo_RatRes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_RatRes) Then
                 myVwContab_CalculoRubricaInfo.Tipo_RatRes = Tipo_RatRes
             End If
-            If Me.IsColumnNull(ColumnNames.Complementar_Res) Then
-                Me.SetColumnNull(ColumnNames.Complementar_Res)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Complementar_Res) Then
                 myVwContab_CalculoRubricaInfo.Complementar_Res = Complementar_Res
             End If
             

@@ -1604,40 +1604,28 @@ Inherits SqlClientEntity
             objVwContab_DecimoTerceiroLiquidoInfo.EmpresaLot = Me.EmpresaLot
             ' A nullable column that is null on the current row is not copied, so the info keeps
             ' that field's default.
-            If ( Me.IsColumnNull(ColumnNames.EmpresaContab) ) Then
-                MyBase.SetColumnNull(ColumnNames.EmpresaContab)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaContab) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.EmpresaContab = Me.EmpresaContab
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.EmpresaPagamento) ) Then
-                MyBase.SetColumnNull(ColumnNames.EmpresaPagamento)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaPagamento) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.EmpresaPagamento = Me.EmpresaPagamento
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.EmpresaProc) ) Then
-                MyBase.SetColumnNull(ColumnNames.EmpresaProc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.EmpresaProc) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.EmpresaProc = Me.EmpresaProc
             End If
             
             objVwContab_DecimoTerceiroLiquidoInfo.ObraLot = Me.ObraLot
-            If ( Me.IsColumnNull(ColumnNames.ObraContab) ) Then
-                MyBase.SetColumnNull(ColumnNames.ObraContab)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraContab) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.ObraContab = Me.ObraContab
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.ObraPagamento) ) Then
-                MyBase.SetColumnNull(ColumnNames.ObraPagamento)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraPagamento) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.ObraPagamento = Me.ObraPagamento
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.ObraProc) ) Then
-                MyBase.SetColumnNull(ColumnNames.ObraProc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.ObraProc) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.ObraProc = Me.ObraProc
             End If
             
@@ -1645,94 +1633,66 @@ Inherits SqlClientEntity
             objVwContab_DecimoTerceiroLiquidoInfo.TipoFolha = Me.TipoFolha
             objVwContab_DecimoTerceiroLiquidoInfo.Valor = Me.Valor
             objVwContab_DecimoTerceiroLiquidoInfo.Valor_Pag = Me.Valor_Pag
-            If ( Me.IsColumnNull(ColumnNames.CAP) ) Then
-                MyBase.SetColumnNull(ColumnNames.CAP)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CAP) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.CAP = Me.CAP
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.Tipo_PD) ) Then
-                MyBase.SetColumnNull(ColumnNames.Tipo_PD)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_PD) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.Tipo_PD = Me.Tipo_PD
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.Retencao_PD) ) Then
-                MyBase.SetColumnNull(ColumnNames.Retencao_PD)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Retencao_PD) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.Retencao_PD = Me.Retencao_PD
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.CodProvDesc) ) Then
-                MyBase.SetColumnNull(ColumnNames.CodProvDesc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.CodProvDesc) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.CodProvDesc = Me.CodProvDesc
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.NumProc) ) Then
-                MyBase.SetColumnNull(ColumnNames.NumProc)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumProc) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.NumProc = Me.NumProc
             End If
             
             objVwContab_DecimoTerceiroLiquidoInfo.Cod_pes = Me.Cod_pes
-            If ( Me.IsColumnNull(ColumnNames.Nome_pes) ) Then
-                MyBase.SetColumnNull(ColumnNames.Nome_pes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Nome_pes) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.Nome_pes = Me.Nome_pes
             End If
             
             objVwContab_DecimoTerceiroLiquidoInfo.Reintegrado = Me.Reintegrado
             objVwContab_DecimoTerceiroLiquidoInfo.Tipo = Me.Tipo
             objVwContab_DecimoTerceiroLiquidoInfo.Ord = Me.Ord
-            If ( Me.IsColumnNull(ColumnNames.DescCap) ) Then
-                MyBase.SetColumnNull(ColumnNames.DescCap)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DescCap) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.DescCap = Me.DescCap
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.DataPgto) ) Then
-                MyBase.SetColumnNull(ColumnNames.DataPgto)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataPgto) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.DataPgto = Me.DataPgto
             End If
             
             objVwContab_DecimoTerceiroLiquidoInfo.NumCapRH = Me.NumCapRH
             objVwContab_DecimoTerceiroLiquidoInfo.NumResFer = Me.NumResFer
-            If ( Me.IsColumnNull(ColumnNames.DataAnoAqFerias) ) Then
-                MyBase.SetColumnNull(ColumnNames.DataAnoAqFerias)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataAnoAqFerias) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.DataAnoAqFerias = Me.DataAnoAqFerias
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.DataRetorno) ) Then
-                MyBase.SetColumnNull(ColumnNames.DataRetorno)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataRetorno) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.DataRetorno = Me.DataRetorno
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.NumReintegracao) ) Then
-                MyBase.SetColumnNull(ColumnNames.NumReintegracao)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.NumReintegracao) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.NumReintegracao = Me.NumReintegracao
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.DataRescisao) ) Then
-                MyBase.SetColumnNull(ColumnNames.DataRescisao)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.DataRescisao) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.DataRescisao = Me.DataRescisao
             End If
             
             objVwContab_DecimoTerceiroLiquidoInfo.ContabilizaPagadora_CapEmp = Me.ContabilizaPagadora_CapEmp
-            If ( Me.IsColumnNull(ColumnNames.Tipo_RatRes) ) Then
-                MyBase.SetColumnNull(ColumnNames.Tipo_RatRes)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Tipo_RatRes) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.Tipo_RatRes = Me.Tipo_RatRes
             End If
             
-            If ( Me.IsColumnNull(ColumnNames.Complementar_Res) ) Then
-                MyBase.SetColumnNull(ColumnNames.Complementar_Res)
-            Else
+            If Not Me.IsColumnNull(ColumnNames.Complementar_Res) Then
                 objVwContab_DecimoTerceiroLiquidoInfo.Complementar_Res = Me.Complementar_Res
             End If
             

@@ -3000,119 +3000,79 @@ Partial Public MustInherit Class _VwContab_DecimoTerceiroRubrica
 				objVwContab_DecimoTerceiroRubricaInfo.EmpresaLot = Me.EmpresaLot
 				' For a NULL column the info field is not assigned and keeps the info object's
 				' default.
-				If IsColumnNull(ColumnNames.EmpresaContab) Then
-					Me.SetColumnNull(ColumnNames.EmpresaContab)
-				Else
+				If Not IsColumnNull(ColumnNames.EmpresaContab) Then
 					objVwContab_DecimoTerceiroRubricaInfo.EmpresaContab = Me.EmpresaContab
 				End If
-				If IsColumnNull(ColumnNames.EmpresaPagamento) Then
-					Me.SetColumnNull(ColumnNames.EmpresaPagamento)
-				Else
+				If Not IsColumnNull(ColumnNames.EmpresaPagamento) Then
 					objVwContab_DecimoTerceiroRubricaInfo.EmpresaPagamento = Me.EmpresaPagamento
 				End If
-				If IsColumnNull(ColumnNames.EmpresaProc) Then
-					Me.SetColumnNull(ColumnNames.EmpresaProc)
-				Else
+				If Not IsColumnNull(ColumnNames.EmpresaProc) Then
 					objVwContab_DecimoTerceiroRubricaInfo.EmpresaProc = Me.EmpresaProc
 				End If
 				objVwContab_DecimoTerceiroRubricaInfo.ObraLot = Me.ObraLot
-				If IsColumnNull(ColumnNames.ObraContab) Then
-					Me.SetColumnNull(ColumnNames.ObraContab)
-				Else
+				If Not IsColumnNull(ColumnNames.ObraContab) Then
 					objVwContab_DecimoTerceiroRubricaInfo.ObraContab = Me.ObraContab
 				End If
-				If IsColumnNull(ColumnNames.ObraPagamento) Then
-					Me.SetColumnNull(ColumnNames.ObraPagamento)
-				Else
+				If Not IsColumnNull(ColumnNames.ObraPagamento) Then
 					objVwContab_DecimoTerceiroRubricaInfo.ObraPagamento = Me.ObraPagamento
 				End If
-				If IsColumnNull(ColumnNames.ObraProc) Then
-					Me.SetColumnNull(ColumnNames.ObraProc)
-				Else
+				If Not IsColumnNull(ColumnNames.ObraProc) Then
 					objVwContab_DecimoTerceiroRubricaInfo.ObraProc = Me.ObraProc
 				End If
 				' Required columns are copied without a NULL check, matching what AddNew and
 				' ValidaDadosNotNull expect.
 				objVwContab_DecimoTerceiroRubricaInfo.DataFolha = Me.DataFolha
 				objVwContab_DecimoTerceiroRubricaInfo.TipoFolha = Me.TipoFolha
-				If IsColumnNull(ColumnNames.Valor) Then
-					Me.SetColumnNull(ColumnNames.Valor)
-				Else
+				If Not IsColumnNull(ColumnNames.Valor) Then
 					objVwContab_DecimoTerceiroRubricaInfo.Valor = Me.Valor
 				End If
-				If IsColumnNull(ColumnNames.Valor_Pag) Then
-					Me.SetColumnNull(ColumnNames.Valor_Pag)
-				Else
+				If Not IsColumnNull(ColumnNames.Valor_Pag) Then
 					objVwContab_DecimoTerceiroRubricaInfo.Valor_Pag = Me.Valor_Pag
 				End If
-				If IsColumnNull(ColumnNames.CAP) Then
-					Me.SetColumnNull(ColumnNames.CAP)
-				Else
+				If Not IsColumnNull(ColumnNames.CAP) Then
 					objVwContab_DecimoTerceiroRubricaInfo.CAP = Me.CAP
 				End If
 				objVwContab_DecimoTerceiroRubricaInfo.Tipo_PD = Me.Tipo_PD
 				objVwContab_DecimoTerceiroRubricaInfo.Retencao_PD = Me.Retencao_PD
 				objVwContab_DecimoTerceiroRubricaInfo.CodProvDesc = Me.CodProvDesc
-				If IsColumnNull(ColumnNames.NumProc) Then
-					Me.SetColumnNull(ColumnNames.NumProc)
-				Else
+				If Not IsColumnNull(ColumnNames.NumProc) Then
 					objVwContab_DecimoTerceiroRubricaInfo.NumProc = Me.NumProc
 				End If
-				If IsColumnNull(ColumnNames.NumProcPDC) Then
-					Me.SetColumnNull(ColumnNames.NumProcPDC)
-				Else
+				If Not IsColumnNull(ColumnNames.NumProcPDC) Then
 					objVwContab_DecimoTerceiroRubricaInfo.NumProcPDC = Me.NumProcPDC
 				End If
 				objVwContab_DecimoTerceiroRubricaInfo.Cod_pes = Me.Cod_pes
-				If IsColumnNull(ColumnNames.Nome_pes) Then
-					Me.SetColumnNull(ColumnNames.Nome_pes)
-				Else
+				If Not IsColumnNull(ColumnNames.Nome_pes) Then
 					objVwContab_DecimoTerceiroRubricaInfo.Nome_pes = Me.Nome_pes
 				End If
 				objVwContab_DecimoTerceiroRubricaInfo.Reintegrado = Me.Reintegrado
 				objVwContab_DecimoTerceiroRubricaInfo.Tipo = Me.Tipo
 				objVwContab_DecimoTerceiroRubricaInfo.Ord = Me.Ord
-				If IsColumnNull(ColumnNames.DescCap) Then
-					Me.SetColumnNull(ColumnNames.DescCap)
-				Else
+				If Not IsColumnNull(ColumnNames.DescCap) Then
 					objVwContab_DecimoTerceiroRubricaInfo.DescCap = Me.DescCap
 				End If
-				If IsColumnNull(ColumnNames.DataPgto) Then
-					Me.SetColumnNull(ColumnNames.DataPgto)
-				Else
+				If Not IsColumnNull(ColumnNames.DataPgto) Then
 					objVwContab_DecimoTerceiroRubricaInfo.DataPgto = Me.DataPgto
 				End If
 				objVwContab_DecimoTerceiroRubricaInfo.NumCapRH = Me.NumCapRH
 				objVwContab_DecimoTerceiroRubricaInfo.NumResFer = Me.NumResFer
-				If IsColumnNull(ColumnNames.DataAnoAqFerias) Then
-					Me.SetColumnNull(ColumnNames.DataAnoAqFerias)
-				Else
+				If Not IsColumnNull(ColumnNames.DataAnoAqFerias) Then
 					objVwContab_DecimoTerceiroRubricaInfo.DataAnoAqFerias = Me.DataAnoAqFerias
 				End If
-				If IsColumnNull(ColumnNames.DataRetorno) Then
-					Me.SetColumnNull(ColumnNames.DataRetorno)
-				Else
+				If Not IsColumnNull(ColumnNames.DataRetorno) Then
 					objVwContab_DecimoTerceiroRubricaInfo.DataRetorno = Me.DataRetorno
 				End If
-				If IsColumnNull(ColumnNames.NumReintegracao) Then
-					Me.SetColumnNull(ColumnNames.NumReintegracao)
-				Else
+				If Not IsColumnNull(ColumnNames.NumReintegracao) Then
 					objVwContab_DecimoTerceiroRubricaInfo.NumReintegracao = Me.NumReintegracao
 				End If
-				If IsColumnNull(ColumnNames.DataRescisao) Then
-					Me.SetColumnNull(ColumnNames.DataRescisao)
-				Else
+				If Not IsColumnNull(ColumnNames.DataRescisao) Then
 					objVwContab_DecimoTerceiroRubricaInfo.DataRescisao = Me.DataRescisao
 				End If
 				objVwContab_DecimoTerceiroRubricaInfo.ContabilizaPagadora_CapEmp = Me.ContabilizaPagadora_CapEmp
-				If IsColumnNull(ColumnNames.Tipo_RatRes) Then
-					Me.SetColumnNull(ColumnNames.Tipo_RatRes)
-				Else
+				If Not IsColumnNull(ColumnNames.Tipo_RatRes) Then
 					objVwContab_DecimoTerceiroRubricaInfo.Tipo_RatRes = Me.Tipo_RatRes
 				End If
-				If IsColumnNull(ColumnNames.Complementar_Res) Then
-					Me.SetColumnNull(ColumnNames.Complementar_Res)
-				Else
+				If Not IsColumnNull(ColumnNames.Complementar_Res) Then
 					objVwContab_DecimoTerceiroRubricaInfo.Complementar_Res = Me.Complementar_Res
 				End If
 

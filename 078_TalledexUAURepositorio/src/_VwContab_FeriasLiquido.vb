@@ -2031,113 +2031,75 @@ Public MustInherit Class _VwContab_FeriasLiquido
 			objInfo.EmpresaLot = Me.EmpresaLot
 			' NULL columns are not assigned on objInfo, so those members keep the info's default
 			' values.
-			If MyBase.IsColumnNull("EmpresaContab") Then
-				MyBase.SetColumnNull("EmpresaContab")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaContab") Then
 				objInfo.EmpresaContab = Me.EmpresaContab
 			End If
-			If MyBase.IsColumnNull("EmpresaPagamento") Then
-				MyBase.SetColumnNull("EmpresaPagamento")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaPagamento") Then
 				objInfo.EmpresaPagamento = Me.EmpresaPagamento
 			End If
-			If MyBase.IsColumnNull("EmpresaProc") Then
-				MyBase.SetColumnNull("EmpresaProc")
-			Else
+			If Not MyBase.IsColumnNull("EmpresaProc") Then
 				objInfo.EmpresaProc = Me.EmpresaProc
 			End If
 			objInfo.ObraLot = Me.ObraLot
-			If MyBase.IsColumnNull("ObraContab") Then
-				MyBase.SetColumnNull("ObraContab")
-			Else
+			If Not MyBase.IsColumnNull("ObraContab") Then
 				objInfo.ObraContab = Me.ObraContab
 			End If
-			If MyBase.IsColumnNull("ObraPagamento") Then
-				MyBase.SetColumnNull("ObraPagamento")
-			Else
+			If Not MyBase.IsColumnNull("ObraPagamento") Then
 				objInfo.ObraPagamento = Me.ObraPagamento
 			End If
-			If MyBase.IsColumnNull("ObraProc") Then
-				MyBase.SetColumnNull("ObraProc")
-			Else
+			If Not MyBase.IsColumnNull("ObraProc") Then
 				objInfo.ObraProc = Me.ObraProc
 			End If
 			objInfo.DataFolha = Me.DataFolha
 			objInfo.TipoFolha = Me.TipoFolha
 			objInfo.Valor = Me.Valor
 			objInfo.Valor_Pag = Me.Valor_Pag
-			If MyBase.IsColumnNull("CAP") Then
-				MyBase.SetColumnNull("CAP")
-			Else
+			If Not MyBase.IsColumnNull("CAP") Then
 				objInfo.CAP = Me.CAP
 			End If
-			If MyBase.IsColumnNull("Tipo_PD") Then
-				MyBase.SetColumnNull("Tipo_PD")
-			Else
+			If Not MyBase.IsColumnNull("Tipo_PD") Then
 				objInfo.Tipo_PD = Me.Tipo_PD
 			End If
-			If MyBase.IsColumnNull("Retencao_PD") Then
-				MyBase.SetColumnNull("Retencao_PD")
-			Else
+			If Not MyBase.IsColumnNull("Retencao_PD") Then
 				objInfo.Retencao_PD = Me.Retencao_PD
 			End If
-			If MyBase.IsColumnNull("CodProvDesc") Then
-				MyBase.SetColumnNull("CodProvDesc")
-			Else
+			If Not MyBase.IsColumnNull("CodProvDesc") Then
 				objInfo.CodProvDesc = Me.CodProvDesc
 			End If
-			If MyBase.IsColumnNull("NumProc") Then
-				MyBase.SetColumnNull("NumProc")
-			Else
+			If Not MyBase.IsColumnNull("NumProc") Then
 				objInfo.NumProc = Me.NumProc
 			End If
 			objInfo.Cod_pes = Me.Cod_pes
-			If MyBase.IsColumnNull("Nome_pes") Then
-				MyBase.SetColumnNull("Nome_pes")
-			Else
+			If Not MyBase.IsColumnNull("Nome_pes") Then
 				objInfo.Nome_pes = Me.Nome_pes
 			End If
 			objInfo.Reintegrado = Me.Reintegrado
 			objInfo.GeraProcessoEhEstavaVazio = Me.GeraProcessoEhEstavaVazio
 			objInfo.Tipo = Me.Tipo
 			objInfo.Ord = Me.Ord
-			If MyBase.IsColumnNull("DescCap") Then
-				MyBase.SetColumnNull("DescCap")
-			Else
+			If Not MyBase.IsColumnNull("DescCap") Then
 				objInfo.DescCap = Me.DescCap
 			End If
-			If MyBase.IsColumnNull("DataPgto") Then
-				MyBase.SetColumnNull("DataPgto")
-			Else
+			If Not MyBase.IsColumnNull("DataPgto") Then
 				objInfo.DataPgto = Me.DataPgto
 			End If
 			objInfo.NumCapRH = Me.NumCapRH
 			objInfo.NumResFer = Me.NumResFer
 			objInfo.DataAnoAqFerias = Me.DataAnoAqFerias
-			If MyBase.IsColumnNull("DataRetorno") Then
-				MyBase.SetColumnNull("DataRetorno")
-			Else
+			If Not MyBase.IsColumnNull("DataRetorno") Then
 				objInfo.DataRetorno = Me.DataRetorno
 			End If
-			If MyBase.IsColumnNull("NumReintegracao") Then
-				MyBase.SetColumnNull("NumReintegracao")
-			Else
+			If Not MyBase.IsColumnNull("NumReintegracao") Then
 				objInfo.NumReintegracao = Me.NumReintegracao
 			End If
-			If MyBase.IsColumnNull("DataRescisao") Then
-				MyBase.SetColumnNull("DataRescisao")
-			Else
+			If Not MyBase.IsColumnNull("DataRescisao") Then
 				objInfo.DataRescisao = Me.DataRescisao
 			End If
 			objInfo.ContabilizaPagadora_CapEmp = Me.ContabilizaPagadora_CapEmp
-			If MyBase.IsColumnNull("Tipo_RatRes") Then
-				MyBase.SetColumnNull("Tipo_RatRes")
-			Else
+			If Not MyBase.IsColumnNull("Tipo_RatRes") Then
 				objInfo.Tipo_RatRes = Me.Tipo_RatRes
 			End If
-			If MyBase.IsColumnNull("Complementar_Res") Then
-				MyBase.SetColumnNull("Complementar_Res")
-			Else
+			If Not MyBase.IsColumnNull("Complementar_Res") Then
 				objInfo.Complementar_Res = Me.Complementar_Res
 			End If
 		End If

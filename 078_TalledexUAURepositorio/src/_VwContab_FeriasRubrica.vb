@@ -1534,122 +1534,80 @@ Public MustInherit Class _VwContab_FeriasRubrica
 				' without a check.
 				objInfo.Liquido = Liquido
 				objInfo.EmpresaLot = EmpresaLot
-				If MyBase.IsColumnNull("EmpresaContab") Then
-					MyBase.SetColumnNull("EmpresaContab")
-				Else
+				If Not MyBase.IsColumnNull("EmpresaContab") Then
 					objInfo.EmpresaContab = EmpresaContab
 				End If
-				If MyBase.IsColumnNull("EmpresaPagamento") Then
-					MyBase.SetColumnNull("EmpresaPagamento")
-				Else
+				If Not MyBase.IsColumnNull("EmpresaPagamento") Then
 					objInfo.EmpresaPagamento = EmpresaPagamento
 				End If
-				If MyBase.IsColumnNull("EmpresaProc") Then
-					MyBase.SetColumnNull("EmpresaProc")
-				Else
+				If Not MyBase.IsColumnNull("EmpresaProc") Then
 					objInfo.EmpresaProc = EmpresaProc
 				End If
 				objInfo.ObraLot = ObraLot
-				If MyBase.IsColumnNull("ObraContab") Then
-					MyBase.SetColumnNull("ObraContab")
-				Else
+				If Not MyBase.IsColumnNull("ObraContab") Then
 					objInfo.ObraContab = ObraContab
 				End If
-				If MyBase.IsColumnNull("ObraPagamento") Then
-					MyBase.SetColumnNull("ObraPagamento")
-				Else
+				If Not MyBase.IsColumnNull("ObraPagamento") Then
 					objInfo.ObraPagamento = ObraPagamento
 				End If
-				If MyBase.IsColumnNull("ObraProc") Then
-					MyBase.SetColumnNull("ObraProc")
-				Else
+				If Not MyBase.IsColumnNull("ObraProc") Then
 					objInfo.ObraProc = ObraProc
 				End If
-				If MyBase.IsColumnNull("DataFolha") Then
-					MyBase.SetColumnNull("DataFolha")
-				Else
+				If Not MyBase.IsColumnNull("DataFolha") Then
 					objInfo.DataFolha = DataFolha
 				End If
 				objInfo.TipoFolha = TipoFolha
-				If MyBase.IsColumnNull("Valor") Then
-					MyBase.SetColumnNull("Valor")
-				Else
+				If Not MyBase.IsColumnNull("Valor") Then
 					objInfo.Valor = Valor
 				End If
-				If MyBase.IsColumnNull("Valor_Pag") Then
-					MyBase.SetColumnNull("Valor_Pag")
-				Else
+				If Not MyBase.IsColumnNull("Valor_Pag") Then
 					objInfo.Valor_Pag = Valor_Pag
 				End If
-				If MyBase.IsColumnNull("CAP") Then
-					MyBase.SetColumnNull("CAP")
-				Else
+				If Not MyBase.IsColumnNull("CAP") Then
 					objInfo.CAP = Me.CAP
 				End If
-				If MyBase.IsColumnNull("Tipo_PD") Then
-					MyBase.SetColumnNull("Tipo_PD")
-				Else
+				If Not MyBase.IsColumnNull("Tipo_PD") Then
 					objInfo.Tipo_PD = Tipo_PD
 				End If
 				objInfo.Retencao_PD = Retencao_PD
 				objInfo.CodProvDesc = CodProvDesc
-				If MyBase.IsColumnNull("NumProc") Then
-					MyBase.SetColumnNull("NumProc")
-				Else
+				If Not MyBase.IsColumnNull("NumProc") Then
 					objInfo.NumProc = NumProc
 				End If
-				If MyBase.IsColumnNull("NumProcPDC") Then
-					MyBase.SetColumnNull("NumProcPDC")
-				Else
+				If Not MyBase.IsColumnNull("NumProcPDC") Then
 					objInfo.NumProcPDC = NumProcPDC
 				End If
 				objInfo.Cod_pes = Cod_pes
-				If MyBase.IsColumnNull("Nome_pes") Then
-					MyBase.SetColumnNull("Nome_pes")
-				Else
+				If Not MyBase.IsColumnNull("Nome_pes") Then
 					objInfo.Nome_pes = Nome_pes
 				End If
 				objInfo.Reintegrado = Reintegrado
 				objInfo.GeraProcessoEhEstavaVazio = GeraProcessoEhEstavaVazio
 				objInfo.Tipo = Tipo
 				objInfo.Ord = Ord
-				If MyBase.IsColumnNull("DescCap") Then
-					MyBase.SetColumnNull("DescCap")
-				Else
+				If Not MyBase.IsColumnNull("DescCap") Then
 					objInfo.DescCap = DescCap
 				End If
-				If MyBase.IsColumnNull("DataPgto") Then
-					MyBase.SetColumnNull("DataPgto")
-				Else
+				If Not MyBase.IsColumnNull("DataPgto") Then
 					objInfo.DataPgto = DataPgto
 				End If
 				objInfo.NumCapRH = NumCapRH
 				objInfo.NumResFer = NumResFer
 				objInfo.DataAnoAqFerias = DataAnoAqFerias
-				If MyBase.IsColumnNull("DataRetorno") Then
-					MyBase.SetColumnNull("DataRetorno")
-				Else
+				If Not MyBase.IsColumnNull("DataRetorno") Then
 					objInfo.DataRetorno = DataRetorno
 				End If
-				If MyBase.IsColumnNull("NumReintegracao") Then
-					MyBase.SetColumnNull("NumReintegracao")
-				Else
+				If Not MyBase.IsColumnNull("NumReintegracao") Then
 					objInfo.NumReintegracao = NumReintegracao
 				End If
-				If MyBase.IsColumnNull("DataRescisao") Then
-					MyBase.SetColumnNull("DataRescisao")
-				Else
+				If Not MyBase.IsColumnNull("DataRescisao") Then
 					objInfo.DataRescisao = DataRescisao
 				End If
 				objInfo.ContabilizaPagadora_CapEmp = ContabilizaPagadora_CapEmp
-				If MyBase.IsColumnNull("Tipo_RatRes") Then
-					MyBase.SetColumnNull("Tipo_RatRes")
-				Else
+				If Not MyBase.IsColumnNull("Tipo_RatRes") Then
 					objInfo.Tipo_RatRes = Tipo_RatRes
 				End If
-				If MyBase.IsColumnNull("Complementar_Res") Then
-					MyBase.SetColumnNull("Complementar_Res")
-				Else
+				If Not MyBase.IsColumnNull("Complementar_Res") Then
 					objInfo.Complementar_Res = Complementar_Res
 				End If
 			End If

@@ -2899,133 +2899,87 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 			' Required columns are copied from the row without a null check.
 			objInfo.Liquido = Liquido
 			' A null optional column is not copied, so the info keeps its own value for it.
-			If MyBase.IsColumnNull(ColumnNames.EmpresaLot) Then
-				MyBase.SetColumnNull(ColumnNames.EmpresaLot)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.EmpresaLot) Then
 				objInfo.EmpresaLot = EmpresaLot
 			End If
-			If MyBase.IsColumnNull(ColumnNames.EmpresaContab) Then
-				MyBase.SetColumnNull(ColumnNames.EmpresaContab)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.EmpresaContab) Then
 				objInfo.EmpresaContab = EmpresaContab
 			End If
-			If MyBase.IsColumnNull(ColumnNames.EmpresaPagamento) Then
-				MyBase.SetColumnNull(ColumnNames.EmpresaPagamento)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.EmpresaPagamento) Then
 				objInfo.EmpresaPagamento = EmpresaPagamento
 			End If
-			If MyBase.IsColumnNull(ColumnNames.EmpresaProc) Then
-				MyBase.SetColumnNull(ColumnNames.EmpresaProc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.EmpresaProc) Then
 				objInfo.EmpresaProc = EmpresaProc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ObraLot) Then
-				MyBase.SetColumnNull(ColumnNames.ObraLot)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObraLot) Then
 				objInfo.ObraLot = ObraLot
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ObraContab) Then
-				MyBase.SetColumnNull(ColumnNames.ObraContab)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObraContab) Then
 				objInfo.ObraContab = ObraContab
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ObraPagamento) Then
-				MyBase.SetColumnNull(ColumnNames.ObraPagamento)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObraPagamento) Then
 				objInfo.ObraPagamento = ObraPagamento
 			End If
-			If MyBase.IsColumnNull(ColumnNames.ObraProc) Then
-				MyBase.SetColumnNull(ColumnNames.ObraProc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.ObraProc) Then
 				objInfo.ObraProc = ObraProc
 			End If
 			' DataFolha is read through GetDateTime with no null check, like the other
 			' required columns.
 			objInfo.DataFolha = DataFolha
 			objInfo.TipoFolha = TipoFolha
-			If MyBase.IsColumnNull(ColumnNames.Valor) Then
-				MyBase.SetColumnNull(ColumnNames.Valor)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Valor) Then
 				objInfo.Valor = Valor
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Valor_Pag) Then
-				MyBase.SetColumnNull(ColumnNames.Valor_Pag)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Valor_Pag) Then
 				objInfo.Valor_Pag = Valor_Pag
 			End If
-			If MyBase.IsColumnNull(ColumnNames.CAP) Then
-				MyBase.SetColumnNull(ColumnNames.CAP)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.CAP) Then
 				objInfo.CAP = Me.CAP
 			End If
 			objInfo.Tipo_PD = Tipo_PD
 			objInfo.Retencao_PD = Retencao_PD
 			objInfo.CodProvDesc = CodProvDesc
-			If MyBase.IsColumnNull(ColumnNames.NumProc) Then
-				MyBase.SetColumnNull(ColumnNames.NumProc)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumProc) Then
 				objInfo.NumProc = NumProc
 			End If
-			If MyBase.IsColumnNull(ColumnNames.NumProcPDC) Then
-				MyBase.SetColumnNull(ColumnNames.NumProcPDC)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumProcPDC) Then
 				objInfo.NumProcPDC = NumProcPDC
 			End If
 			objInfo.Cod_pes = Cod_pes
-			If MyBase.IsColumnNull(ColumnNames.Nome_pes) Then
-				MyBase.SetColumnNull(ColumnNames.Nome_pes)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Nome_pes) Then
 				objInfo.Nome_pes = Nome_pes
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Reintegrado) Then
-				MyBase.SetColumnNull(ColumnNames.Reintegrado)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Reintegrado) Then
 				objInfo.Reintegrado = Reintegrado
 			End If
 			' Tipo and Ord are copied straight from the row, like the other required columns.
 			objInfo.Tipo = Tipo
 			objInfo.Ord = Ord
-			If MyBase.IsColumnNull(ColumnNames.DescCap) Then
-				MyBase.SetColumnNull(ColumnNames.DescCap)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DescCap) Then
 				objInfo.DescCap = DescCap
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataPgto) Then
-				MyBase.SetColumnNull(ColumnNames.DataPgto)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataPgto) Then
 				objInfo.DataPgto = DataPgto
 			End If
 			objInfo.NumCapRH = NumCapRH
 			objInfo.NumResFer = NumResFer
-			If MyBase.IsColumnNull(ColumnNames.DataAnoAqFerias) Then
-				MyBase.SetColumnNull(ColumnNames.DataAnoAqFerias)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataAnoAqFerias) Then
 				objInfo.DataAnoAqFerias = DataAnoAqFerias
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataRetorno) Then
-				MyBase.SetColumnNull(ColumnNames.DataRetorno)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataRetorno) Then
 				objInfo.DataRetorno = DataRetorno
 			End If
-			If MyBase.IsColumnNull(ColumnNames.NumReintegracao) Then
-				MyBase.SetColumnNull(ColumnNames.NumReintegracao)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.NumReintegracao) Then
 				objInfo.NumReintegracao = NumReintegracao
 			End If
-			If MyBase.IsColumnNull(ColumnNames.DataRescisao) Then
-				MyBase.SetColumnNull(ColumnNames.DataRescisao)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.DataRescisao) Then
 				objInfo.DataRescisao = DataRescisao
 			End If
 			objInfo.ContabilizaPagadora_CapEmp = ContabilizaPagadora_CapEmp
-			If MyBase.IsColumnNull(ColumnNames.Tipo_RatRes) Then
-				MyBase.SetColumnNull(ColumnNames.Tipo_RatRes)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Tipo_RatRes) Then
 				objInfo.Tipo_RatRes = Tipo_RatRes
 			End If
-			If MyBase.IsColumnNull(ColumnNames.Complementar_Res) Then
-				MyBase.SetColumnNull(ColumnNames.Complementar_Res)
-			Else
+			If Not MyBase.IsColumnNull(ColumnNames.Complementar_Res) Then
 				objInfo.Complementar_Res = Complementar_Res
 			End If
 		End If

@@ -1622,14 +1622,10 @@ Public MustInherit Class _Webhook
 			objWebhookInfo.UsuarioCriacao_whook = Me.UsuarioCriacao_whook
 			' A NULL alteration date or user is left unset on the returned object rather than read
 			' through the typed property.
-			If MyBase.IsColumnNull("DataAlteracao_whook") Then
-				MyBase.SetColumnNull("DataAlteracao_whook")
-			Else
+			If Not MyBase.IsColumnNull("DataAlteracao_whook") Then
 				objWebhookInfo.DataAlteracao_whook = Me.DataAlteracao_whook
 			End If
-			If MyBase.IsColumnNull("UsuarioAlteracao_whook") Then
-				MyBase.SetColumnNull("UsuarioAlteracao_whook")
-			Else
+			If Not MyBase.IsColumnNull("UsuarioAlteracao_whook") Then
 				objWebhookInfo.UsuarioAlteracao_whook = Me.UsuarioAlteracao_whook
 			End If
 			objWebhookInfo.CodigoEvento_whook = Me.CodigoEvento_whook

@@ -1335,9 +1335,7 @@ Partial Public MustInherit Class _WorkFlow
             objWorkFlowInfo.Prazo_wkf = Me.Prazo_wkf
             ' When NumOco_wkf is null, the info object's NumOco_wkf is left at its default instead
             ' of being copied.
-            If (MyBase.IsColumnNull("NumOco_wkf")) Then
-                MyBase.SetColumnNull("NumOco_wkf")
-            Else
+            If Not MyBase.IsColumnNull("NumOco_wkf") Then
                 objWorkFlowInfo.NumOco_wkf = Me.NumOco_wkf
             End If
         End If

@@ -516,23 +516,17 @@ Public MustInherit Class _CategoriaMix
         ' that case the result is a new CategoriaMixInfo with nothing set.
         If (Not Me.DefaultView.EOF) AndAlso (Not Me.DefaultView.BOF) Then
             objCategoriaMixInfo.Num_mix = Me.Num_mix
-            If Me.IsColumnNull("Desc_mix") Then
-                Me.SetColumnNull("Desc_mix")
-            Else
+            If Not Me.IsColumnNull("Desc_mix") Then
                 objCategoriaMixInfo.Desc_mix = Me.Desc_mix
             End If
 
             objCategoriaMixInfo.AtInat_mix = Me.AtInat_mix
 
-            If Me.IsColumnNull("DataCad_mix") Then
-                Me.SetColumnNull("DataCad_mix")
-            Else
+            If Not Me.IsColumnNull("DataCad_mix") Then
                 objCategoriaMixInfo.DataCad_mix = Me.DataCad_mix
             End If
 
-            If Me.IsColumnNull("UsrCad_mix") Then
-                Me.SetColumnNull("UsrCad_mix")
-            Else
+            If Not Me.IsColumnNull("UsrCad_mix") Then
                 objCategoriaMixInfo.UsrCad_mix = Me.UsrCad_mix
             End If
 

@@ -934,30 +934,20 @@ Public MustInherit Class _ContaTributo
             objContaTributoInfo.UsrCad_ct = Me.UsrCad_ct
             objContaTributoInfo.DataCad_ct = Me.DataCad_ct
             objContaTributoInfo.RespFixo_ct = Me.RespFixo_ct
-            If MyBase.IsColumnNull("Anexos_ct") Then
-                MyBase.SetColumnNull("Anexos_ct")
-            Else
+            If Not MyBase.IsColumnNull("Anexos_ct") Then
                 objContaTributoInfo.Anexos_ct = Me.Anexos_ct
             End If
             objContaTributoInfo.Descr_ct = Me.Descr_ct
-            If MyBase.IsColumnNull("NomeTitular_ct") Then
-                MyBase.SetColumnNull("NomeTitular_ct")
-            Else
+            If Not MyBase.IsColumnNull("NomeTitular_ct") Then
                 objContaTributoInfo.NomeTitular_ct = Me.NomeTitular_ct
             End If
-            If MyBase.IsColumnNull("EmpresaBanco_ct") Then
-                MyBase.SetColumnNull("EmpresaBanco_ct")
-            Else
+            If Not MyBase.IsColumnNull("EmpresaBanco_ct") Then
                 objContaTributoInfo.EmpresaBanco_ct = Me.EmpresaBanco_ct
             End If
-            If MyBase.IsColumnNull("NumeroBanco_ct") Then
-                MyBase.SetColumnNull("NumeroBanco_ct")
-            Else
+            If Not MyBase.IsColumnNull("NumeroBanco_ct") Then
                 objContaTributoInfo.NumeroBanco_ct = Me.NumeroBanco_ct
             End If
-            If MyBase.IsColumnNull("ContaBanco_ct") Then
-                MyBase.SetColumnNull("ContaBanco_ct")
-            Else
+            If Not MyBase.IsColumnNull("ContaBanco_ct") Then
                 objContaTributoInfo.ContaBanco_ct = Me.ContaBanco_ct
             End If
         End If

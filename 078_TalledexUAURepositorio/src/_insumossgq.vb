@@ -658,34 +658,22 @@ Public MustInherit Class _insumossgq
                objinsumossgqInfo.CodInsumo_ins = Me.CodInsumo_ins()
                ' A null column leaves the matching info field at its default value. Only non-null
                ' columns are copied.
-               If Me.IsColumnNull(ColumnNames.Crite_ins) Then
-                   Me.SetColumnNull(ColumnNames.Crite_ins)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Crite_ins) Then
                    objinsumossgqInfo.Crite_ins = Me.Crite_ins()
                End If
-               If Me.IsColumnNull(ColumnNames.Especi_ins) Then
-                   Me.SetColumnNull(ColumnNames.Especi_ins)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Especi_ins) Then
                    objinsumossgqInfo.Especi_ins = Me.Especi_ins()
                End If
-               If Me.IsColumnNull(ColumnNames.Iden_ins) Then
-                   Me.SetColumnNull(ColumnNames.Iden_ins)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Iden_ins) Then
                    objinsumossgqInfo.Iden_ins = Me.Iden_ins()
                End If
-               If Me.IsColumnNull(ColumnNames.Orienta_ins) Then
-                   Me.SetColumnNull(ColumnNames.Orienta_ins)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Orienta_ins) Then
                    objinsumossgqInfo.Orienta_ins = Me.Orienta_ins()
                End If
-               If Me.IsColumnNull(ColumnNames.Obs_ins) Then
-                   Me.SetColumnNull(ColumnNames.Obs_ins)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Obs_ins) Then
                    objinsumossgqInfo.Obs_ins = Me.Obs_ins()
                End If
-               If Me.IsColumnNull(ColumnNames.Verifi_ins) Then
-                   Me.SetColumnNull(ColumnNames.Verifi_ins)
-               Else
+               If Not Me.IsColumnNull(ColumnNames.Verifi_ins) Then
                    objinsumossgqInfo.Verifi_ins = Me.Verifi_ins()
                End If
                objinsumossgqInfo.Controlar_ins = Me.Controlar_ins()
