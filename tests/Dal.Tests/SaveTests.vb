@@ -2,7 +2,8 @@
 ' a new, a changed and a deleted row reach the table; a save failing midway writes nothing, and saves inside the
 ' thread's TransactionMgr transaction go or stay with its rollback or commit; a save that reads its new rows back gives
 ' them their identity (ManifestoEletronicoMunicipDescarregamento); an Info added over loaded rows changes the row of its key or
-' adds one; an Info inserted gets its identity, and is altered and deleted by it.
+' adds one; an Info inserted gets its identity, and is altered and deleted by it; a row read into an Info (SituacaoRAIS) is
+' not written back.
 
 
 <Collection("SqlServerStandIn")>
@@ -147,6 +148,17 @@ Public Class SaveTests
         Assert.Equal(1, CInt(_db.Scalar("SELECT COUNT(*) FROM ManifestoEletronicoMunicipDescarregamento WHERE NumMe_memd = 29009")))
         Assert.Equal(1101, CInt(_db.Scalar("SELECT NumCid_memd FROM ManifestoEletronicoMunicipDescarregamento WHERE Num_memd = " & numero)))
     End Sub
+
+    <Fact>
+    Public Sub ARowReadIntoAnInfoWithANullColumnIsNotWrittenBackBySave()
+        _db.Execute("INSERT INTO SituacaoRAIS VALUES ('91', NULL)")
+        Dim e As New SituacaoRAIS()
+        Assert.True(e.LoadByPrimaryKey("91"))
+        Assert.True(e.GetInfoData().IsColumnNull("Descricao_SitR"))
+        _db.Execute("UPDATE SituacaoRAIS SET Descricao_SitR = 'Outro usuário' WHERE Codigo_SitR = '91'")
+        e.Save()
+        Assert.Equal("Outro usuário", _db.Scalar("SELECT Descricao_SitR FROM SituacaoRAIS WHERE Codigo_SitR = '91'"))
+    End Sub
 End Class
 
 ''' <summary>The tables the DAL tests read, created once on the stand-in.</summary>
@@ -160,6 +172,7 @@ Friend Module DalSchema
                    " CONSTRAINT [PK_ConfigCadObrigatorio] PRIMARY KEY ([Processo_Obrig], [Tabela_Obrig]))")
         db.Execute("CREATE TABLE [ManifestoEletronicoMunicipDescarregamento] ([Num_memd] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [EmpresaMe_memd] SMALLINT NULL, [NumMe_memd] INT NULL, [NumCid_memd] INT NULL)")
         db.Execute("CREATE TABLE [ProcessosObrig] ([Num_proc] SMALLINT NOT NULL PRIMARY KEY, [Desc_proc] VARCHAR(40) NULL)")
+        db.Execute("CREATE TABLE [SituacaoRAIS] ([Codigo_SitR] VARCHAR(2) NOT NULL PRIMARY KEY, [Descricao_SitR] VARCHAR(30) NULL)")
         db.Execute("INSERT INTO ProcessosObrig VALUES (7, 'Compras')" &
                    " INSERT INTO ConfigCadObrigatorio VALUES (7, 'Pessoas', 'CPF', NULL, 'ana', '2024-01-01', 2)" &
                    " INSERT INTO ConfigCadObrigatorio VALUES (7, 'Obras', 'Alvara', 'pdf', 'ana', '2024-01-01', 3)")
