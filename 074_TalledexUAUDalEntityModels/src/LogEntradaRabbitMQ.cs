@@ -54,7 +54,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                     && Mensagem_logentmq == other.Mensagem_logentmq;
         }
 
-        public override bool Equals(object obj) => base.Equals(obj as ILogEntradaRabbitMQ);
+        public override bool Equals(object obj) => Equals(obj as ILogEntradaRabbitMQ);
 
         /// <summary>
         /// Includes the message body, so long messages are hashed in full.
