@@ -61,7 +61,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                     && Mensagem_logsaimq == other.Mensagem_logsaimq;
         }
 
-        public override bool Equals(object obj) => base.Equals(obj as ILogSaidaRabbitMQ);
+        public override bool Equals(object obj) => Equals(obj as ILogSaidaRabbitMQ);
 
         /// <summary>
         /// Every field, including the date and the full message, goes into the hash, in declaration
