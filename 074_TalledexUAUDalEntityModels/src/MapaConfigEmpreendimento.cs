@@ -104,6 +104,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                 && PatrimonioAfetacao_mce == other.PatrimonioAfetacao_mce
                 && RegistroIncorporacao_mce == other.RegistroIncorporacao_mce
                 && TipoImplantacao_mce == other.TipoImplantacao_mce
+                && TotalQuadraTorre_mce == other.TotalQuadraTorre_mce
                 && UrlLocalizacao_mce == other.UrlLocalizacao_mce
                 && UrlSiteEmpreendimento_mce == other.UrlSiteEmpreendimento_mce
                 && Username_mce == other.Username_mce;
@@ -133,6 +134,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                 .Hash(PatrimonioAfetacao_mce)
                 .Hash(RegistroIncorporacao_mce)
                 .Hash(TipoImplantacao_mce)
+                .Hash(TotalQuadraTorre_mce)
                 .Hash(UrlLocalizacao_mce)
                 .Hash(UrlSiteEmpreendimento_mce)
                 .Hash(Username_mce);   
