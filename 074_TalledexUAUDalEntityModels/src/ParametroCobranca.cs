@@ -10,7 +10,7 @@ namespace Talledex.UAU.Dal.Entity.Models
     /// Bank billing parameter for one company, identified by Empresa_pcb plus Num_pcb. No property
     /// here carries a key attribute.
     /// </summary>
-    [Table("MapaConfigEmpreendimento")]
+    [Table("ParametroCobranca")]
     [DataContract]
     public class ParametroCobranca : IEquatable<IParametroCobranca>,
                                      IParametroCobranca
