@@ -271,7 +271,8 @@ namespace Talledex.UAU.Dal.Entity.Models
                 && Status_pfh == other.Status_pfh
                 && LogErros_pfh == other.LogErros_pfh
                 && StatusTituloHCM_pfh == other.StatusTituloHCM_pfh
-                && Anexos_pfh == other.Anexos_pfh;
+                && Anexos_pfh == other.Anexos_pfh
+                && Grupo_pfhp == other.Grupo_pfhp;
         }
 
         /// <summary>
@@ -339,6 +340,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             // order. Any code that must reproduce this hash has to follow the listed sequence.
             hashCode = hashCode.Hash(StatusTituloHCM_pfh);
             hashCode = hashCode.Hash(Anexos_pfh);
+            hashCode = hashCode.Hash(Grupo_pfhp);
             return (int)hashCode;
         }
 
