@@ -15,25 +15,30 @@ namespace Talledex.UAU.Dal.Entity.Models
     public class PlanilhaCronograma : IPlanilhaCronograma
     {
         /// <summary>
-        /// Only Empresa_plm is marked as key, though several rows of one company differ by work,
-        /// budget, item and period.
+        /// Company, work, budget, service, item and period together form the key, since several
+        /// rows of one company differ by work, budget, item and period.
         /// </summary>
         [Key]
         [DataMember(Name = "Empresa_plm")]
         public Int16 Empresa_plm { get; set; }
 
+        [Key]
         [DataMember(Name = "Obra_plm")]
         public string Obra_plm { get; set; }
 
+        [Key]
         [DataMember(Name = "NumOrca_plm")]
         public Int32 NumOrca_plm { get; set; }
 
+        [Key]
         [DataMember(Name = "Serv_plm")]
         public string Serv_plm { get; set; }
 
+        [Key]
         [DataMember(Name = "Item_plm")]
         public string Item_plm { get; set; }
 
+        [Key]
         [DataMember(Name = "Periodo_plm")]
         public DateTime Periodo_plm { get; set; }
 
