@@ -67,11 +67,11 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         public override int GetHashCode()
         {
-            // A Num_rs of 0 hashes as 0. The dates are hashed with their time of day, so two
-            // records that compare equal can still hash differently when only the time differs.
-            return ((((((((unchecked(17 * 23) + (Num_rs == 0 ? 0 : Num_rs.GetHashCode())) * 23 + DataInicio_rs.GetHashCode()) * 23
+            // Num_rs is left out, since an id of 0 matches any id in Equals. The dates are
+            // hashed by day only, as Equals compares them.
+            return (((((((unchecked(17 * 23) + DataInicio_rs.Date.GetHashCode()) * 23
                 + ValorImovelNovo_rs.GetHashCode()) * 23 + ValorLoteResidencial_rs.GetHashCode()) * 23 + ValorAluguel_rs.GetHashCode()) * 23
-                + (UsrCad_rs?.GetHashCode() ?? 0)) * 23 + DataCad_rs.GetHashCode()));
+                + (UsrCad_rs?.GetHashCode() ?? 0)) * 23 + DataCad_rs.Date.GetHashCode()));
         }
     }
 }
