@@ -79,7 +79,8 @@ namespace Talledex.UAU.Dal.Entity.Models
                 && UsrTransmissao_rrl == other.UsrTransmissao_rrl
                 && MotivoFalha_rrl == other.MotivoFalha_rrl
                 && PayloadBody_rrl == other.PayloadBody_rrl
-                && PayloadResponse_rrl == other.PayloadResponse_rrl;
+                && PayloadResponse_rrl == other.PayloadResponse_rrl
+                && IdentificadorEvento_rrl == other.IdentificadorEvento_rrl;
         }
 
         public override bool Equals(object obj)
@@ -88,8 +89,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         }
 
         /// <summary>
-        /// IdentificadorEvento_rrl is left out of the hash, so two logs that differ only in that
-        /// field compare equal.
+        /// Every field, IdentificadorEvento_rrl included, is folded into the hash.
         /// </summary>
         public override int GetHashCode()
         {
@@ -108,7 +108,8 @@ namespace Talledex.UAU.Dal.Entity.Models
             
             // The last field is folded in by the cast of the final Hash call, not by a separate
             // assignment.
-            return (int)hashCode.Hash(PayloadResponse_rrl);
+            hashCode = hashCode.Hash(PayloadResponse_rrl);
+            return (int)hashCode.Hash(IdentificadorEvento_rrl);
         }
     }
 }
