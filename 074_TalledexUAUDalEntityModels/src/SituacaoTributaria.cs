@@ -40,16 +40,16 @@ namespace Talledex.UAU.Dal.Entity.Models
 
         /// <summary>
         /// The field hashes are combined with XOR, so equal fields cancel each other out, and
-        /// swapping two values of the same type gives the same result. Only UsrCad_st is
-        /// null-guarded, so a null Codigo_st or Descricao_st throws NullReferenceException here.
+        /// swapping two values of the same type gives the same result. Null string fields
+        /// contribute zero to the hash.
         /// Equals is not overridden, so equality stays by reference even though this hash is value
         /// based.
         /// </summary>
         public override int GetHashCode()
         {
             return Num_st.GetHashCode()
-                   ^ Codigo_st.GetHashCode()
-                   ^ Descricao_st.GetHashCode()
+                   ^ (Codigo_st?.GetHashCode() ?? 0)
+                   ^ (Descricao_st?.GetHashCode() ?? 0)
                    ^ Tipo_st.GetHashCode()
                    ^ AtInat_st.GetHashCode()
                    ^ DataCad_st.GetHashCode()
