@@ -332,7 +332,7 @@ namespace Talledex.UAU.Dal.Dto.Models
 
         /// <summary>
         /// Equality compares, field by field, every property hashed in GetHashCode, in the same
-        /// order. NumRet_vhist is not hashed and so is not compared. A null argument returns false.
+        /// order. A null argument returns false.
         /// </summary>
         public bool Equals(IVendaHist other)
         {
@@ -397,6 +397,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 && this.NumCsf_vhist == other.NumCsf_vhist
                 && this.NumFin_vhist == other.NumFin_vhist
                 && this.NumNovaVend_vhist == other.NumNovaVend_vhist
+                && this.NumRet_vhist == other.NumRet_vhist
                 && this.NumVend_vhist == other.NumVend_vhist
                 && this.Num_vhist == other.Num_vhist
                 && this.ObraFiscal_vhist == other.ObraFiscal_vhist
@@ -531,6 +532,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 hash = hash.Hash(this.NumCsf_vhist);
                 hash = hash.Hash(this.NumFin_vhist);
                 hash = hash.Hash(this.NumNovaVend_vhist);
+                hash = hash.Hash(this.NumRet_vhist);
                 hash = hash.Hash(this.NumVend_vhist);
                 hash = hash.Hash(this.Num_vhist);
                 hash = hash.Hash(this.ObraFiscal_vhist);
