@@ -234,7 +234,8 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendasRecebidas);
 
         /// <summary>
-        /// Two records count as equal when their GetHashCode results match. Because every field
+        /// Two records count as equal when their GetHashCode results match and, when both are
+        /// VendasRecebidas, every property value matches as well. Because every field
         /// below is hashed, equality depends on all columns, not on a key.
         /// </summary>
         public bool Equals(IVendasRecebidas other)
@@ -246,7 +247,15 @@ namespace Talledex.UAU.Dal.Entity.Models
             // implementation is compared by whatever hash it produces.
             var o = other.GetHashCode();
 
-            return GetHashCode() == o;
+            if (GetHashCode() != o) return false;
+
+            var v = other as VendasRecebidas;
+            if (v == null) return true;
+
+            foreach (var p in typeof(VendasRecebidas).GetProperties())
+                if (!object.Equals(p.GetValue(this, null), p.GetValue(v, null))) return false;
+
+            return true;
         }
 
         /// <summary>
