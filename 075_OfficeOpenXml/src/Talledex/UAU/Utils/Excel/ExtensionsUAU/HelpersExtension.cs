@@ -7,7 +7,7 @@ namespace Talledex.UAU.Utils.Excel.ExtensionsUAU
     {
         public static int LastRowUsed(this ExcelCellAddress value, ExcelWorksheet worksheet, int firstCol, int lastCol)
         {
-            var row = worksheet.Dimension.End.Row;
+            var row = worksheet.Dimension?.End.Row ?? 1;
             // Row 1 is treated as the header and never checked, so a sheet with no values below it
             // returns 1.
             while (row >= 2)
