@@ -108,10 +108,14 @@ namespace Talledex.UAU.RabbitMQ.RabbitMQ
                 var script = uow.NewService<IRabbitMQUauService>();
                 uow.Begin();
 
-                // The value object is mutated: after saving, its Senha_rmq holds ciphertext, so
-                // saving it again would encrypt twice.
-                var senhaCriptografada = EncriptografarSenha(value.Senha_rmq);
-                value.Senha_rmq = senhaCriptografada;
+                // The value object is mutated: after saving, its Senha_rmq holds ciphertext. A
+                // password equal to the stored ciphertext is kept as is.
+                var salva = value.Num_rmq > 0 ? script.ConsultarConfiguracao(value.Num_rmq).FirstOrDefault() : null;
+                if (salva == null || salva.Senha_rmq != value.Senha_rmq)
+                {
+                    var senhaCriptografada = EncriptografarSenha(value.Senha_rmq);
+                    value.Senha_rmq = senhaCriptografada;
+                }
 
                 // Se o num_rmq for -1 é uma opção nova sendo inserida.
                 if(value.Num_rmq > 0)
