@@ -286,13 +286,13 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
                         + "	WHEN 0 THEN '0|'+ CAST(Empresa_dlgs AS varchar)  "
                         + "	ELSE '1|'+ CAST(CodPes_dlgs AS varchar)  "
                         + "END AS ChaveSocio, "
-                        + "Iddlg_dlgs "
+                        + "StatusPgto_dlgs, Iddlg_dlgs "
                         + "FROM DistribuicaoLucroGeradaSocio "
                         + ") "
                         + "AS Socios ON Socios.Iddlg_dlgs = DistribuicaoLucroGerada.Id_dlg "
                     + "WHERE Empresa_dl IN @Empresas "
                     + "AND TipoContrato_dl = @TipoContrato "
-                    + (statusPagamento != 2 ? "AND StatusPgto_dlgs = @StatusPagamento " : "")
+                    + (statusPagamento != 2 ? "AND Socios.StatusPgto_dlgs = @StatusPagamento " : "")
                     + (socioTipo.Count > 0 ? "AND ChaveSocio IN @ChaveSocio" : ""),
                     new
                     {
@@ -469,7 +469,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
         /// </summary>
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaObrasControleFinanceiro(short empresa, int tipo, string usuario)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Cod_obr AS Codigo_str, Descr_obr AS Descricao, Empresa_obr AS Empresa "
                     + "FROM EntSaiEmpAplic "
@@ -488,9 +488,9 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaObrasTransferenciaBancariaReceita(short empresa, string usuario)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
-                    "SELECT DISTINCT Cod_obr AS Codigo_str, descr_obr AS Descricao "
+                    "SELECT DISTINCT Cod_obr AS Codigo_str, descr_obr AS Descricao, Empresa_obr AS Empresa "
                     + "FROM TransfBco "
                     + "INNER JOIN Obras ON cod_obr = ObraCred_tb AND Empresa_obr = EmpresaCred_tb "
                     + "INNER JOIN ObrUsr ON Emp_uo = Empresa_obr AND Obr_uo = cod_obr "
@@ -506,7 +506,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaObrasTransferenciaBancariaDespesa(short empresa, string usuario)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Cod_obr AS Codigo_str, descr_obr AS Descricao, Empresa_obr AS Empresa "
                     + "FROM TransfBco "
@@ -529,7 +529,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaObrasDistrato(short empresa, string usuario)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Cod_obr AS Codigo_str, Descr_obr AS Descricao, Empresa_obr AS Empresa "
                     + " FROM VendaDistrato "
@@ -553,7 +553,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
         /// </summary>
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaObrasProcessoPagamento(short empresa, string usuario)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT cod_obr AS Codigo_str, descr_obr AS Descricao, Empresa_obr AS Empresa "
                     + "FROM ( "
@@ -581,7 +581,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
         /// </summary>
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCategoriasRecebimento(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Codigo_cmf AS Codigo_str, Desc_cmf AS Descricao "
                     + "FROM ( "
@@ -617,7 +617,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
         /// </summary>
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCategoriasControleFinanceiro(string chaveEmpresaObra, int tipo)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Codigo_cmf AS Codigo, Desc_cmf AS Descricao "
                     + "FROM EntSaiEmpAplic "
@@ -638,7 +638,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCategoriasTrasferenciaBancariaReceita(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Codigo_cmf AS Codigo_str, Desc_cmf AS Descricao "
                     + "FROM TransfBco "
@@ -656,7 +656,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCategoriasProcessoPagamento(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Codigo_cmf AS Codigo_str, Desc_cmf AS Descricao "
                     + "FROM Itens_proc "
@@ -675,7 +675,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCategoriasTrasferenciaBancariaDespesa(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Codigo_cmf AS Codigo_str, Desc_cmf AS Descricao "
                     + "FROM TransfBco "
@@ -694,7 +694,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCapControleFinanceiro(string chaveEmpresaObra, int tipo)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT codigo_cger AS Codigo_str, Desc_cger AS Descricao "
                     + "FROM EntSaiEmpAplic "
@@ -713,7 +713,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCapTrasferenciaBancariaReceita(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT codigo_cger AS Codigo_str, Desc_cger AS Descricao "
                     + "FROM TransfBco "
@@ -732,7 +732,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCapTrasferenciaBancariaDespesa(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT codigo_cger AS Codigo_str, Desc_cger AS Descricao "
                     + "FROM TransfBco "
@@ -750,7 +750,7 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
 
         public IEnumerable<IVendaCarteiraPopUpDto> BuscaCapProcessoPagamento(string chaveEmpresaObra)
         {
-            return this.UAUConnection.Query<IVendaCarteiraPopUpDto>
+            return this.UAUConnection.Query<VendaCarteiraPopUpDto>
                 (
                     "SELECT DISTINCT Codigo_cger AS Codigo_str, Desc_cger AS Descricao "
                     + "FROM  Itens_Proc "
