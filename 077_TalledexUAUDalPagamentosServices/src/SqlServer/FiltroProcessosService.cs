@@ -100,9 +100,8 @@ namespace Talledex.UAU.Dal.Pagamentos.Services.SqlServer
                                 WHERE CodTela_CfgLt = @CodigoTela 
                                 AND UsrConfig_CfgLt = @UsuarioAtivo";
 
-            // Asks Dapper for the interface type itself, not the ConfigLayoutTela class used
-            // everywhere else.
-            var ret = UAUConnection.Query<IConfigLayoutTela>(strSQL, new { CodigoTela = codTela, UsuarioAtivo = usrAtivo }, base.UAUTransaction);
+            // Asks Dapper for the ConfigLayoutTela class used everywhere else.
+            var ret = UAUConnection.Query<ConfigLayoutTela>(strSQL, new { CodigoTela = codTela, UsuarioAtivo = usrAtivo }, base.UAUTransaction);
 
             // When the user has no layout saved for the screen, an empty ConfigLayoutTela is
             // returned rather than null.
