@@ -73,6 +73,7 @@ namespace Talledex.UAU.BarCode.Services
                     // Each strip is decoded independently; a QR code cut across a strip boundary
                     // may not be found in either strip.
                     result = reader.Decode(imageSplitted);
+                    imageSplitted.Dispose();
 
                     if (result != null)
                         qrCodes.Add(result.Text);
@@ -80,6 +81,7 @@ namespace Talledex.UAU.BarCode.Services
 
                 // Clears the reader before the next page; options and reader are rebuilt per page.
                 reader = null;
+                imagemPdf.Dispose();
             }
 
             return qrCodes;
@@ -97,6 +99,8 @@ namespace Talledex.UAU.BarCode.Services
 
             UAUPrompt.SetMessageProgress("Identificando QR Code...", 60);
 
+            try
+            {
             foreach (var imagemPdf in imagensPdf)
             {
                 //Configurando opções para decodificar código
@@ -141,6 +145,12 @@ namespace Talledex.UAU.BarCode.Services
                 if (result != null)
                     return SanitizarPixCopiaECola(result.Text);
 
+            }
+            }
+            finally
+            {
+                foreach (var imagem in imagensPdf)
+                    imagem.Dispose();
             }
 
             return null;
@@ -198,6 +208,7 @@ namespace Talledex.UAU.BarCode.Services
                 if (result != null)
                     qrCodes.Add(SanitizarPixCopiaECola(result.Text));
 
+                imagemPdf.Dispose();
             }
 
             return qrCodes;
