@@ -207,11 +207,13 @@ Public Class AjustesEncargos
 
         'Percentual = ValorOriginal / ValorTotalOriginal
         itensComposicao.ForEach(Sub(ByVal item As ItemEncargoAuxiliar)
-                                    ' The original composition total must be non-zero, since
-                                    ' each item's share is its original value divided by it.
+                                    ' Each item's share is its original value divided by the
+                                    ' original composition total. When that total is zero,
+                                    ' every share is zero and the rounding step below puts
+                                    ' the whole new value on the first item.
                                     ' For example, items of 60 and 40 out of 100 get shares
                                     ' 0.6 and 0.4, so a new value of 150 becomes 90 and 60.
-                                    item.Percentual = item.ValorOrinignal / valorTotalOriginalComposicao
+                                    item.Percentual = If(valorTotalOriginalComposicao = 0, 0, item.ValorOrinignal / valorTotalOriginalComposicao)
                                     item.ValorNovo = MetodosGerais.ArredN(valorAlteracao * item.Percentual, 2)
                                 End Sub)
 
