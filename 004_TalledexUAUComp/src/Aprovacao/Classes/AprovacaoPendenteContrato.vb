@@ -80,8 +80,8 @@ Public Class AprovacaoPendenteContrato
             End If
 
             If listaEmpresaRetorno.Trim <> "" Then
-                ' Drops the trailing comma added after the last case result.
-                listaEmpresaRetorno = listaEmpresaRetorno.Substring(0, listaEmpresaRetorno.Length - 1)
+                ' Drops the empty items of cases with no result and the trailing comma.
+                listaEmpresaRetorno = String.Join(",", listaEmpresaRetorno.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
             End If
             Return listaEmpresaRetorno
         Catch ex As Exception
@@ -516,8 +516,8 @@ Public Class AprovacaoPendenteContrato
                         numeroFaixaAprovContrato = 0
                     End If
 
-                    ' Add throws on a duplicate key, so each company/contract pair must reach the
-                    ' list at most once per call.
+                    ' Add throws on a duplicate key. Cases 4 and 5 can meet a pair once per
+                    ' matching range, so they set the key instead of adding it.
                     cadeiaCaracter = numEmpresa & "|" & numContrato
 
                     'Verifica se o usuário já tem aprovação sobre o contrato.
@@ -592,10 +592,10 @@ Public Class AprovacaoPendenteContrato
                                                 ' Case 4 ignores the approval order: any entry for
                                                 ' the contract's range is enough.
                                                 If hCargos.Count > 0 Then
-                                                    listaContratosRetorno.Add(cadeiaCaracter, cadeiaCaracter)
+                                                    listaContratosRetorno(cadeiaCaracter) = cadeiaCaracter
                                                 End If
                                             ElseIf hCargos.ContainsKey(nivelAprovador) Then
-                                                listaContratosRetorno.Add(cadeiaCaracter, cadeiaCaracter)
+                                                listaContratosRetorno(cadeiaCaracter) = cadeiaCaracter
                                             End If
                                         End If
                                     End If
