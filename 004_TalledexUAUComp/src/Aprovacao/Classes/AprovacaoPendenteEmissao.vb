@@ -85,9 +85,9 @@ Public Class AprovacaoPendenteEmissao
                 End If
             End If
 
-            ' Drops only the comma appended after the last case that ran.
+            ' Drops the empty entries left by cases that found nothing, and the comma after the last case.
             If listaGeral.Trim <> "" Then
-                listaGeral = listaGeral.Substring(0, listaGeral.Length() - 1)
+                listaGeral = String.Join(",", listaGeral.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
             End If
 
             Return listaGeral
@@ -238,11 +238,11 @@ Public Class AprovacaoPendenteEmissao
     ''' that follows the approvals already given.
     ''' </summary>
     Private Function ConsultarAprovacoesPendentesCaso3(listaEmpresas As String) As String
+        Dim rsEstAprovCaso3 As Recordset = New Recordset
+        Dim rsAprovacaoEmissao As Recordset = New Recordset
+        Dim rsEMissoesPendentes As New Recordset
         Try
             Dim estruturaAprovEmpresa As New EstruturaAprovEmpresa
-            Dim rsEstAprovCaso3 As Recordset = New Recordset
-            Dim rsAprovacaoEmissao As Recordset = New Recordset
-            Dim rsEMissoesPendentes As New Recordset
             Dim listaEstruturaAprovUsuario As Hashtable
             Dim listaAprovacaoEmpresa As Hashtable
             Dim listaEmissaoPendente As Hashtable
@@ -287,6 +287,10 @@ Public Class AprovacaoPendenteEmissao
 
         Catch ex As Exception
             Throw
+        Finally
+            If rsEMissoesPendentes IsNot Nothing AndAlso rsEMissoesPendentes.State <> ObjectStateEnum.adStateClosed Then rsEMissoesPendentes.Close()
+            If rsAprovacaoEmissao IsNot Nothing AndAlso rsAprovacaoEmissao.State <> ObjectStateEnum.adStateClosed Then rsAprovacaoEmissao.Close()
+            If rsEstAprovCaso3 IsNot Nothing AndAlso rsEstAprovCaso3.State <> ObjectStateEnum.adStateClosed Then rsEstAprovCaso3.Close()
         End Try
     End Function
     ''' <summary>
@@ -294,11 +298,11 @@ Public Class AprovacaoPendenteEmissao
     ''' matched by structure number and range number.
     ''' </summary>
     Private Function ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObras As String, tipoCaso As CasoAprovacaoPendente) As String
+        Dim rsEstAprovCaso As Recordset = New Recordset
+        Dim rsAprovacaoEmissao As Recordset = New Recordset
+        Dim rsEMissoesPendentes As New Recordset
         Try
             Dim estruturaAprovEmpresa As New EstruturaAprovEmpresa
-            Dim rsEstAprovCaso As Recordset = New Recordset
-            Dim rsAprovacaoEmissao As Recordset = New Recordset
-            Dim rsEMissoesPendentes As New Recordset
             Dim listaEstruturaAprovUsuario As Hashtable
             Dim listaAprovacaoEmpresa As Hashtable
             Dim listaEmissaoPendente As Hashtable
@@ -338,6 +342,10 @@ Public Class AprovacaoPendenteEmissao
             Return resultado
         Catch ex As Exception
             Throw
+        Finally
+            If rsEMissoesPendentes IsNot Nothing AndAlso rsEMissoesPendentes.State <> ObjectStateEnum.adStateClosed Then rsEMissoesPendentes.Close()
+            If rsAprovacaoEmissao IsNot Nothing AndAlso rsAprovacaoEmissao.State <> ObjectStateEnum.adStateClosed Then rsAprovacaoEmissao.Close()
+            If rsEstAprovCaso IsNot Nothing AndAlso rsEstAprovCaso.State <> ObjectStateEnum.adStateClosed Then rsEstAprovCaso.Close()
         End Try
     End Function
 
@@ -657,11 +665,11 @@ Public Class AprovacaoPendenteEmissao
                                             ' Case 4 only needs the range to exist for the user
                                             ' with some entry. The approval level is not checked.
                                             If tipoCaso = CasoAprovacaoPendente.Caso4 Then
-                                                If listaProcParc.Count > 0 Then '' Se no caso 4 o empresa é cadastrada, já adiciona
+                                                If listaProcParc.Count > 0 AndAlso Not listaEmissaoPendente.ContainsKey(EmissaoPendente) Then '' Se no caso 4 o empresa é cadastrada, já adiciona
                                                     listaEmissaoPendente.Add(EmissaoPendente, EmissaoPendente)
                                                 End If
 
-                                            ElseIf listaProcParc.ContainsKey(nivelAprovUsuario) Then ''no caso 5, a emissão deve ter uma faixa aprovada e a mesma ter uma estrutura de aprovação associada
+                                            ElseIf listaProcParc.ContainsKey(nivelAprovUsuario) AndAlso Not listaEmissaoPendente.ContainsKey(EmissaoPendente) Then ''no caso 5, a emissão deve ter uma faixa aprovada e a mesma ter uma estrutura de aprovação associada
 
                                                 listaEmissaoPendente.Add(EmissaoPendente, EmissaoPendente)
                                             End If
