@@ -79,7 +79,8 @@ Namespace Aprovacao.Classes
                     End If
                 End If
 
-                Return listaAprovacao
+                ' Drops the empty items left by cases that found nothing.
+                Return String.Join(",", listaAprovacao.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
             Catch ex As Exception
                 Throw
             End Try
@@ -556,7 +557,7 @@ Namespace Aprovacao.Classes
                                     INNER JOIN FaixaAprovacao
 	                                    ON FaixaAprovacao.NumEstAp_faixaAp = EstruturaAprovacao.Num_EstAp
                                     INNER JOIN cte AS Medicoes
-	                                    ON AprovEmpresa.Empresa_ApEmp IN (SELECT EMPRESA_MED FROM CTE GROUP BY Empresa_med)
+	                                    ON AprovEmpresa.Empresa_ApEmp = Medicoes.empresa
 		                                    AND (FaixaAprovacao.ValorInicial_faixaAp <= CASE
 			                                    WHEN Medicoes.ValorTot_med = 0 THEN 0.01
 			                                    ELSE Medicoes.ValorTot_med
@@ -734,13 +735,15 @@ Namespace Aprovacao.Classes
                                             listaFaixaAprov = listaEstruturaEmpObra.Item(numeroEstruturaAprovMed)
                                             If listaFaixaAprov.ContainsKey(numeroFaixaAprovMed) = True Then
                                                 listaEstrutAprovEmpresa = listaFaixaAprov.Item(numeroFaixaAprovMed)
+                                                ' A total on a limit shared by two bands comes back once per
+                                                ' band, so the key is set rather than added.
                                                 If tipoCaso = 4 Then
                                                     If listaEstrutAprovEmpresa.Count > 0 Then 'Para aprovação por nível o usuário pode aprovar a medição indepentente do Nivel.
-                                                        listaMedicaoPendente.Add(chaveMedicao, chaveMedicao)
+                                                        listaMedicaoPendente(chaveMedicao) = chaveMedicao
                                                     End If
                                                 Else
                                                     If listaEstrutAprovEmpresa.ContainsKey(numEmpObr) Then
-                                                        listaMedicaoPendente.Add(chaveMedicao, chaveMedicao)
+                                                        listaMedicaoPendente(chaveMedicao) = chaveMedicao
                                                     End If
                                                 End If
                                             End If
