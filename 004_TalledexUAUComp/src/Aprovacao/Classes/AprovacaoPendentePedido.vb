@@ -142,7 +142,9 @@ Namespace Aprovacao.Classes
 
                 rsAprovPendente = repAprovPendente.LoadSqlRecordset(consultaCaso1, Nothing, CommandTypeEnum.adCmdText)
 
-                Return MontarListaAprovPendenteString(rsAprovPendente)
+                Dim listaAprovPendente As String = MontarListaAprovPendenteString(rsAprovPendente)
+                rsAprovPendente.Close()
+                Return listaAprovPendente
             Catch ex As Exception
                 Throw
             End Try
@@ -227,15 +229,15 @@ Namespace Aprovacao.Classes
 
         Private Function ConsultarAprovacoesPendentesCaso3(ByVal listaEmpresas As String, _
                                                            ByVal listaEmpresasObras As String, ByVal filtro As String) As String
+            Dim rsEstAprovUsr As New Recordset
+            Dim rsAprovPed As New Recordset
+            Dim rsItensPed As New Recordset
             Try
                 Dim estruturaAprovEmpresa As New EstruturaAprovEmpresa()
                 Dim strSql As String = String.Empty
                 Dim consultaCaso3 As Object = String.Empty
                 Dim consultaItens As Object = String.Empty
                 Dim caso As Object = String.Empty
-                Dim rsEstAprovUsr As New Recordset
-                Dim rsAprovPed As New Recordset
-                Dim rsItensPed As New Recordset
                 Dim repAprovEmp As New Repositorio.AprovEmpresa
                 Dim repAprovPedMat As New Repositorio.AprovacaoPedMat
                 Dim repItensCot As New Repositorio.ItensCot_temp
@@ -285,6 +287,10 @@ Namespace Aprovacao.Classes
                 Return CStr(caso)
             Catch ex As Exception
                 Throw
+            Finally
+                FecharRecordset(rsAprovPed)
+                FecharRecordset(rsItensPed)
+                FecharRecordset(rsEstAprovUsr)
             End Try
         End Function
 
@@ -542,15 +548,15 @@ Namespace Aprovacao.Classes
         End Function
 
         Private Function ConsultarAprovacoesPendentesPorFaixa(ByVal listaEmpresasObras As String, ByVal filtro As String, ByVal tipoCaso As Byte) As String
+            Dim rsEstAprovUsr As New Recordset
+            Dim rsAprovPed As New Recordset
+            Dim rsItensPed As New Recordset
             Try
                 Dim caso As String = String.Empty
                 Dim strSql As String = String.Empty
                 Dim consultaCaso3 As Object = String.Empty
                 Dim consultaItens As Object = String.Empty
                 Dim estruturaAprovEmpresa As New EstruturaAprovEmpresa()
-                Dim rsEstAprovUsr As New Recordset
-                Dim rsAprovPed As New Recordset
-                Dim rsItensPed As New Recordset
                 Dim repAprovEmp As New Repositorio.AprovEmpresa
                 Dim repAprovPedMat As New Repositorio.AprovacaoPedMat
                 Dim repItensCot As New Repositorio.ItensCot_temp
@@ -602,6 +608,10 @@ Namespace Aprovacao.Classes
                 Return CStr(caso)
             Catch ex As Exception
                 Throw
+            Finally
+                FecharRecordset(rsAprovPed)
+                FecharRecordset(rsItensPed)
+                FecharRecordset(rsEstAprovUsr)
             End Try
         End Function
 
@@ -662,7 +672,7 @@ Namespace Aprovacao.Classes
                 Dim expressaoAprov = String.Empty
                 Dim expressaoClausulaWhereExtrapolado = String.Empty
 
-                Select Case tipoPedido
+                Select Case Val(tipoPedido)
                     Case 2, 13, 11, 12, 15, 16
 
                         nmTabelaItens = "ItensCotServ_temp"
@@ -768,7 +778,7 @@ Namespace Aprovacao.Classes
                 Dim validacaoNumeroEstruturaFaixa = String.Empty
                 Dim expressaoClausulaWhereExtrapolado As String = String.Empty
 
-                Select Case tipoPedido
+                Select Case Val(tipoPedido)
                     Case 2, 13, 11, 12, 15, 16
 
                         nmTabelaItens = "ItensCotServ_temp"
@@ -876,7 +886,7 @@ Namespace Aprovacao.Classes
                 Dim where As String = String.Empty
                 Dim expressaoClausulaWhereExtrapolado = String.Empty
 
-                Select Case tipoPedido
+                Select Case Val(tipoPedido)
                     Case 2, 13, 11, 12, 15, 16
 
                         nmTabelaItens = "ItensCotServ_temp"
@@ -963,7 +973,7 @@ Namespace Aprovacao.Classes
                 Dim nmColunaPreco As String = String.Empty
                 Dim expressaoClausulaWhereExtrapolado = String.Empty
 
-                Select Case tipoPedido
+                Select Case Val(tipoPedido)
                     Case 2, 13, 11, 12, 15, 16
 
                         nmTabelaItens = "ItensCotServ_temp"
@@ -1107,8 +1117,8 @@ Namespace Aprovacao.Classes
                                                             ON  Empresa_ped = Empresa_temp
                                                             AND Obra_ped = Obra_temp
                                                             AND cod_ped = NumPedido_temp
-                                                WHERE  PED.Tipo_ped = {1}
-                                                       AND Confirmado_Temp = 0
+                                                WHERE  Confirmado_Temp = 0
+                                                       {1}
                                                        AND {2}
                                             )   AS ITEM_PED
                                              ON  ((EstruturaAprovacao.ValidaPor_EstAp = 0 AND (FaixaAprovacao.ValorInicial_faixaAp <= ITEM_PED.ValorExtrapolado_temp
@@ -1131,7 +1141,7 @@ Namespace Aprovacao.Classes
                                        ValorTotalItem,
                                        FaixaAprovacao.NumEstAp_faixaAp,
                                        FaixaAprovacao.Num_FaixaAp", _
-                            Replace(listaEmpresasObras, "'", "''"), tipoPedido, RetornaExpressaoExtrapolado()))
+                            Replace(listaEmpresasObras, "'", "''"), If(tipoPedido.Trim() = String.Empty, String.Empty, "AND PED.Tipo_ped = " & Convert.ToString(Me.ObterCodigoTipoPedido(tipoPedido))), RetornaExpressaoExtrapolado()))
 
                 Return sbsql.ToString()
 
@@ -1171,6 +1181,12 @@ Namespace Aprovacao.Classes
             Return expCla
 
         End Function
+
+        Private Sub FecharRecordset(ByVal rs As Recordset)
+            If Not IsNothing(rs) AndAlso rs.State <> 0 Then
+                rs.Close()
+            End If
+        End Sub
 
         Private Function ObterCodigoTipoPedido(ByVal tipo As TipoPedidoCot) As Integer
             Try
