@@ -124,8 +124,8 @@ Namespace Aprovacao.Classes
                     ' Caso 2 - Por Departamento
                     strListaEmpresasObrasCaso2 = estruturaEmpresa.casoAprovacaoToString(casosDeAprovacao(Enumeradores.CasoAprovacaoPendente.Caso2), "")
                     If strListaEmpresasObrasCaso2 <> "" Then
-                        ' A comma is added only when earlier cases produced keys, so empty cases
-                        ' leave no stray separators.
+                        ' A comma is added only when earlier cases produced keys; the empty items
+                        ' left by cases that find nothing are dropped before returning.
                         strRetorno = strRetorno & IIf(strRetorno <> "", ",", "") & ConsultarAprovacoesPendentesCaso2(strListaEmpresasObrasCaso2, tipoConsulta)
                     End If
                     ' Caso 3 - Elevação de Aprovação
@@ -149,7 +149,7 @@ Namespace Aprovacao.Classes
                 End If
 
                 ' Empty when no case produced keys.
-                Return strRetorno
+                Return String.Join(",", strRetorno.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
             Catch ex As Exception
                 ' Propagar exceção para camada superior
                 Throw
@@ -822,13 +822,13 @@ Namespace Aprovacao.Classes
 
                                                 If tipoCaso = 4 Then 'Caso seja por ordem hierárquica de faixas de valor sem departamento, ao encontrar uma estrutura significa que pode aprovar.
                                                     If listaNumeroSimulacao.Count > 0 Then
-                                                        listaSimulacaoPendente.Add(strListaEmpresas, strListaEmpresas)
+                                                        listaSimulacaoPendente(strListaEmpresas) = strListaEmpresas
                                                     End If
                                                 Else
                                                     ' Case 5 also requires the user's entry under this
                                                     ' band to contain the next sequence level numEst.
                                                     If listaNumeroSimulacao.ContainsKey(numEst) Then
-                                                        listaSimulacaoPendente.Add(strListaEmpresas, strListaEmpresas)
+                                                        listaSimulacaoPendente(strListaEmpresas) = strListaEmpresas
                                                     End If
                                                 End If
 
