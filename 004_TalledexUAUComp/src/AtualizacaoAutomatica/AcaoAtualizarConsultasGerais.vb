@@ -46,16 +46,18 @@ Namespace AtualizacaoAutomatica
                 ExcluirConsultasGerais()
 
                 ' Atualiza as consultas gerais do uau de acordo com as consultas gerais do suportenet.
-                If AtualizarConsultasGerais() Then
+                Dim atualizado As Boolean = AtualizarConsultasGerais()
+                If atualizado Then
                     OnExecutandoAcao("Gravando data da última atualização das consultas gerais. ")
                     configuracoes.GravarConfigGerais("UltimaAtualizDados", "ConsultaGeral", Now.Date.ToString, False)
+                End If
 
+                dbMgr.CommitTransaction()
+                If atualizado Then
                     OnAcaoFinalizada(True, " ")
                 Else
                     OnAcaoFinalizada(False, " Nenhuma consulta geral atualizada!")
                 End If
-
-                dbMgr.CommitTransaction()
             Catch ex As Exception
                 dbMgr.RollbackTransaction()
                 OnAcaoFinalizada(False, ex.Message)
@@ -170,8 +172,14 @@ Namespace AtualizacaoAutomatica
                             .IntExt_pcg = EnumOrigemVisualizadoreResultado.UAU
                         End With
 
-                        strCodPastaGeral = regPastasConsultaGeral("Cod_pcg").ToString.Substring(0, regPastasConsultaGeral("Cod_pcg").ToString.LastIndexOf("."))
-                        consultageral.InserirPastasConsultaGeral(strCodPastaGeral, auxPastaGerInfo)
+                        If regPastasConsultaGeral("Cod_pcg").ToString.LastIndexOf(".") >= 0 Then
+                            strCodPastaGeral = regPastasConsultaGeral("Cod_pcg").ToString.Substring(0, regPastasConsultaGeral("Cod_pcg").ToString.LastIndexOf("."))
+                            consultageral.InserirPastasConsultaGeral(strCodPastaGeral, auxPastaGerInfo)
+                        Else
+                            ' A top-level folder (no dot in its code) has no parent to be numbered under, so it keeps the code it came with.
+                            Dim pastaNova As New PastasConsultaGeral
+                            pastaNova.Insert(auxPastaGerInfo)
+                        End If
 
                     End If
                 Next
