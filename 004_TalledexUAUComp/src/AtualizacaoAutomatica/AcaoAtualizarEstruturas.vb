@@ -29,15 +29,18 @@ Namespace AtualizacaoAutomatica
                 Transacao.BeginTransaction()
 
                 ExcluirEstruturas()
-                If AtualizarEstruturas() Then
+                Dim atualizado As Boolean = AtualizarEstruturas()
+                If atualizado Then
                     OnExecutandoAcao("Gravando data da última atualização das estruturas do vizualizador de resultados. ")
                     FConfigGeral.GravarConfigGerais("UltimaAtualizDados", "EstruturasVisualizadores", Now.Date.ToString(), False)
+                End If
+                Transacao.CommitTransaction()
+                If atualizado Then
                     OnAcaoFinalizada(True, " ")
                 Else
                     OnAcaoFinalizada(False, " Nenhuma estrutura atualizada!")
 
                 End If
-                Transacao.CommitTransaction()
             Catch ex As Exception
                 Transacao.RollbackTransaction()
                 OnAcaoFinalizada(False, ex.Message)
@@ -718,6 +721,7 @@ Namespace AtualizacaoAutomatica
                             relTextoInfo.IntExtEstrut_reltxt = 0
                             consGer.InserirRelatorioTexto(relTextoInfo)
                         Next
+                        algumaEstruturaAtualizada = True
                     End If
 
                     pr_DataInicial = pr_DataInicialTexto
