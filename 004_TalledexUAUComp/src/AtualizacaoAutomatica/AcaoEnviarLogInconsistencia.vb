@@ -153,7 +153,7 @@ Partial Public Class AcaoEnviarLogInconsistencia
                         objTransaction.RollbackTransaction()
                         ' The counter is raised here and again before the retry. On the first
                         ' failure it goes 0 to 1, passes the check, becomes 2 and retries once. On
-                        ' a second failure it becomes 3, and the call ends without raising.
+                        ' a second failure it becomes 3, and the failure is raised.
                         nTentativas += 1
 
                         Select Case ex.Status
@@ -166,6 +166,8 @@ Partial Public Class AcaoEnviarLogInconsistencia
                                 If nTentativas <= 1 Then
                                     nTentativas += 1
                                     EnviarLogInconsistencia(qtdeLogInconsistencia)
+                                Else
+                                    Throw New ExceptionValidacaoUAU(ex.Message, Nothing, EnumErrosUAU.ErroLogInconsistencia)
                                 End If
 
                             Case Net.WebExceptionStatus.RequestProhibitedByCachePolicy
@@ -240,6 +242,7 @@ Partial Public Class AcaoEnviarLogInconsistencia
         strInserts = strInserts.Replace(ChrW(14), "")
         strInserts = strInserts.Replace(ChrW(15), "")
         strInserts = strInserts.Replace(ChrW(16), "")
+        strInserts = strInserts.Replace(ChrW(17), "")
         strInserts = strInserts.Replace(ChrW(18), "")
         strInserts = strInserts.Replace(ChrW(19), "")
         strInserts = strInserts.Replace(ChrW(20), "")
@@ -282,6 +285,8 @@ Partial Public Class AcaoEnviarLogInconsistencia
                         Else
                             strObjeto = .Fields("Objeto_logi").Value.ToString.Substring(0, 49)
                         End If
+                    Else
+                        strObjeto = String.Empty
                     End If
 
                     strModulo = .Fields("Modulo_logi").Value.ToString.ToUpper()
