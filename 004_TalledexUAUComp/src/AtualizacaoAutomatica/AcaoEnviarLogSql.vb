@@ -36,6 +36,7 @@ Namespace AtualizacaoAutomatica
                     End If
 
                     ProcessoEnviarLog(QTDE_REG_BLOCO, CodigoEmpresaTalledex)
+                    OnAcaoFinalizada(True, " ")
                 End If
             Catch ex As Exception
                 OnAcaoFinalizada(False, ex.Message)
@@ -182,16 +183,16 @@ Namespace AtualizacaoAutomatica
 
                 OnExecutandoAcao("   Excluindo os logs sql ... ")
 
-                DeletarLogSql(dadosLogUso.RecordCount)
+                DeletarLogSql(listaLogsSql)
 
                 OnExecutandoAcao("   Gravando data do último envio de log sql!. ")
                 GerConfiguracoes.GravarConfigGerais("UltimaAtualizDados", "LogSql", Now.ToString("dd/MM/yyyy HH:mm:ss"), False)
-                OnAcaoFinalizada(True, " ")
                 trans.CommitTransaction()
 
             Catch excLogUso As Exception
 
                 trans.RollbackTransaction()
+                Throw
             Finally
                 If Not trans Is Nothing Then
                     trans = Nothing
@@ -219,6 +220,19 @@ Namespace AtualizacaoAutomatica
             End With
 
             LogSql.ExecuteSql(strSQL.ToString)
+        End Sub
+
+        Private Sub DeletarLogSql(ByVal logsEnviados As List(Of DTOLogSql))
+            Dim chaves As New List(Of String)
+            Dim parametros As New System.Collections.Specialized.ListDictionary
+            Dim LogSql As New Talledex.UAU.Repositorio.LogSQL
+
+            For Each item As DTOLogSql In logsEnviados
+                chaves.Add("@Num" & chaves.Count)
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter(chaves(chaves.Count - 1), SqlDbType.Int), item.Num_LogSQL)
+            Next
+
+            LogSql.ExecuteSql("DELETE FROM " & LogSql.QuerySource & " WHERE Num_LogSQL IN(" & String.Join(",", chaves.ToArray()) & ")", parametros)
         End Sub
 
     End Class
