@@ -41,6 +41,7 @@ Namespace AtualizacaoAutomatica
                             EnviarLogUsoSistema(LogUsoSistema.DefaultView, CodigoEmpresaTalledex)
                         End If
                     Next
+                    OnAcaoFinalizada(True, " ")
                 End If
 
             Catch ex As Exception
@@ -121,12 +122,12 @@ Namespace AtualizacaoAutomatica
 
                 OnExecutandoAcao("   Gravando data do último envio de log de uso do UAU!. ")
                 GerConfiguracoes.GravarConfigGerais("UltimaAtualizDados", "LogUsoSistema", Now.ToString("dd/MM/yyyy HH:mm:ss"), False)
-                OnAcaoFinalizada(True, " ")
                 trans.CommitTransaction()
 
             Catch excLogUso As Exception
 
                 trans.RollbackTransaction()
+                Throw
             Finally
                 If Not trans Is Nothing Then
                     trans = Nothing
