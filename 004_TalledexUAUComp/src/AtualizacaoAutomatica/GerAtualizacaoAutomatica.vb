@@ -362,7 +362,7 @@ Public Class GerAtualizacaoAutomatica
             Return objNovVersao
 
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
 
     End Function
@@ -1133,7 +1133,11 @@ Public Class GerAtualizacaoAutomatica
             Using chaveUninstall As RegistryKey = Registry.LocalMachine.OpenSubKey(REGKEY)
                 Dim buscaValor = (From subKey In chaveUninstall.GetSubKeyNames()
                                   Select subKey, chave = chaveUninstall.OpenSubKey(subKey)).
-                                  Select(Function(item) New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")})
+                                  Select(Function(item)
+                                             Using item.chave
+                                                 Return New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")}
+                                             End Using
+                                         End Function)
 
                 If (versaoAplicacao.Equals("")) Then
                     For Each reg In buscaValor
@@ -1147,10 +1151,10 @@ Public Class GerAtualizacaoAutomatica
                     For Each reg In buscaValor
                         If (Not reg Is Nothing AndAlso (Not reg.nome Is Nothing)) Then
                             If (reg.nome.ToUpper().ToString.Equals(nomeAplicacao.ToUpper().ToString())) Then
-                                Dim versaoAplicacaoLocal As String = Trim(reg.versao.ToString.Trim()).Replace(".", "").ToString
-                                Dim versaoAplicacaoParam As String = versaoAplicacao.Replace(".", "").ToString
+                                Dim versaoAplicacaoLocal As String = Trim(reg.versao.ToString.Trim())
+                                Dim versaoAplicacaoParam As String = versaoAplicacao
 
-                                If (Convert.ToInt32(versaoAplicacaoLocal) <= Convert.ToInt32(versaoAplicacaoParam)) Then
+                                If (CompararVersoes(versaoAplicacaoLocal, versaoAplicacaoParam) <= 0) Then
                                     Return True
                                 End If
                             End If
@@ -1159,11 +1163,15 @@ Public Class GerAtualizacaoAutomatica
                 End If
             End Using
 
-            If (Not Registry.LocalMachine.OpenSubKey(REGKEY_WOW) Is Nothing) Then
-                Using chaveUninstallWow As RegistryKey = Registry.LocalMachine.OpenSubKey(REGKEY_WOW)
+            Using chaveUninstallWow As RegistryKey = Registry.LocalMachine.OpenSubKey(REGKEY_WOW)
+                If (Not chaveUninstallWow Is Nothing) Then
                     Dim buscaValorWow = (From subKey In chaveUninstallWow.GetSubKeyNames()
                                          Select subKey, chave = chaveUninstallWow.OpenSubKey(subKey)).
-                                         Select(Function(item) New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")})
+                                         Select(Function(item)
+                                                    Using item.chave
+                                                        Return New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")}
+                                                    End Using
+                                                End Function)
 
                     If (versaoAplicacao.Equals("")) Then
                         For Each regWow In buscaValorWow
@@ -1177,18 +1185,18 @@ Public Class GerAtualizacaoAutomatica
                         For Each regWow In buscaValorWow
                             If (Not regWow Is Nothing AndAlso (Not regWow.nome Is Nothing)) Then
                                 If (regWow.nome.ToUpper().ToString.Equals(nomeAplicacao.ToUpper().ToString())) Then
-                                    Dim versaoAplicacaoLocal As String = Trim(regWow.versao.ToString.Trim()).Replace(".", "").ToString
-                                    Dim versaoAplicacaoParam As String = versaoAplicacao.Replace(".", "").ToString
+                                    Dim versaoAplicacaoLocal As String = Trim(regWow.versao.ToString.Trim())
+                                    Dim versaoAplicacaoParam As String = versaoAplicacao
 
-                                    If (Convert.ToInt32(versaoAplicacaoLocal) <= Convert.ToInt32(versaoAplicacaoParam)) Then
+                                    If (CompararVersoes(versaoAplicacaoLocal, versaoAplicacaoParam) <= 0) Then
                                         Return True
                                     End If
                                 End If
                             End If
                         Next
                     End If
-                End Using
-            End If
+                End If
+            End Using
 
             Return False
         Catch ex As Exception
@@ -1196,6 +1204,19 @@ Public Class GerAtualizacaoAutomatica
         End Try
     End Function
 
+
+    Private Function CompararVersoes(ByVal versaoA As String, ByVal versaoB As String) As Integer
+        Dim partesA As String() = versaoA.Split("."c)
+        Dim partesB As String() = versaoB.Split("."c)
+        For i As Integer = 0 To Math.Max(partesA.Length, partesB.Length) - 1
+            Dim numA As Long = If(i < partesA.Length AndAlso partesA(i).Trim() <> "", Convert.ToInt64(partesA(i)), 0L)
+            Dim numB As Long = If(i < partesB.Length AndAlso partesB(i).Trim() <> "", Convert.ToInt64(partesB(i)), 0L)
+            If numA <> numB Then
+                Return numA.CompareTo(numB)
+            End If
+        Next
+        Return 0
+    End Function
 
     ''' <summary>
     ''' Retorna a versão da aplicação instalada, consultando o registro do Windows.
@@ -1205,7 +1226,11 @@ Public Class GerAtualizacaoAutomatica
             Using chaveUninstall As RegistryKey = Registry.LocalMachine.OpenSubKey(REGKEY)
                 Dim buscaValor = (From subKey In chaveUninstall.GetSubKeyNames()
                                   Select subKey, chave = chaveUninstall.OpenSubKey(subKey)).
-                                  Select(Function(item) New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")})
+                                  Select(Function(item)
+                                             Using item.chave
+                                                 Return New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")}
+                                             End Using
+                                         End Function)
 
                 For Each reg In buscaValor
                     If (Not reg Is Nothing AndAlso (Not reg.nome Is Nothing)) Then
@@ -1216,11 +1241,15 @@ Public Class GerAtualizacaoAutomatica
                 Next
             End Using
 
-            If (Not Registry.LocalMachine.OpenSubKey(REGKEY_WOW) Is Nothing) Then
-                Using chaveUninstallWow As RegistryKey = Registry.LocalMachine.OpenSubKey(REGKEY_WOW)
+            Using chaveUninstallWow As RegistryKey = Registry.LocalMachine.OpenSubKey(REGKEY_WOW)
+                If (Not chaveUninstallWow Is Nothing) Then
                     Dim buscaValorWow = (From subKey In chaveUninstallWow.GetSubKeyNames()
                                          Select subKey, chave = chaveUninstallWow.OpenSubKey(subKey)).
-                                         Select(Function(item) New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")})
+                                         Select(Function(item)
+                                                    Using item.chave
+                                                        Return New With {.nome = item.chave.GetValue("DisplayName"), .versao = item.chave.GetValue("DisplayVersion")}
+                                                    End Using
+                                                End Function)
 
                     For Each regWow In buscaValorWow
                         If (Not regWow Is Nothing AndAlso (Not regWow.nome Is Nothing)) Then
@@ -1229,8 +1258,8 @@ Public Class GerAtualizacaoAutomatica
                             End If
                         End If
                     Next
-                End Using
-            End If
+                End If
+            End Using
 
             Return ""
         Catch ex As Exception
@@ -1347,6 +1376,7 @@ Public Class GerAtualizacaoAutomatica
                                                       Dim bResulImportacao As Boolean = True
                                                       Dim strQuery As String = retorno.extracao.query
                                                       Dim nrPag As Integer = 1
+                                                      Dim tbAnterior As DataTable = Nothing
                                                       Dim strQueryCountColumns As String = strQuery
                                                       Dim dtCountColumns As DataTable
                                                       Dim argsQuery As Object()
@@ -1419,16 +1449,21 @@ Public Class GerAtualizacaoAutomatica
 
                                                           tb = MetodosGerais.RetornaDataTable(sql.ExecuteSql(retorno.extracao.query))
                                                           If tb Is Nothing OrElse tb.Rows.Count = 0 Then
-                                                              Exit While
+                                                              If tbAnterior Is Nothing Then
+                                                                  Exit While
+                                                              End If
+                                                              'Página vazia após uma página completa: envia o fim com os valores da página anterior
+                                                              tb = tbAnterior.Clone()
                                                           End If
+                                                          Dim tbIncremento As DataTable = If(tb.Rows.Count = 0, tbAnterior, tb)
 
                                                           Dim dadosArray As String = Newtonsoft.Json.JsonConvert.SerializeObject(tb)
                                                           If tb.Rows.Count < qtdeLinhas Then
                                                               'Última página: atualiza as colunas de incremento com o maior valor extraído
                                                               For Each colunaIncremento As ColunasIncremento In retorno.extracao.colunas_incremento
                                                                   Dim coluna = colunaIncremento.coluna.Replace("@", "").Trim()
-                                                                  If tb.Columns.Contains(coluna) Then
-                                                                      Dim max = tb.Compute(String.Format("MAX({0})", coluna), "")
+                                                                  If tbIncremento.Columns.Contains(coluna) Then
+                                                                      Dim max = tbIncremento.Compute(String.Format("MAX({0})", coluna), "")
                                                                       If Not (max Is DBNull.Value) AndAlso Not max Is Nothing Then
                                                                           If (TypeOf (max) Is DateTime) Then
                                                                               colunaIncremento.valor = CDate(max).ToString("yyyy-MM-dd") 'Corrigido devido ao retorno já vir com o horário junto e estar faltando dados na extração pois havia mais data e hora do que o registro final
@@ -1459,6 +1494,7 @@ Public Class GerAtualizacaoAutomatica
                                                           End If
                                                           If bResulImportacao Then
                                                               nrPag += 1
+                                                              tbAnterior = tb
                                                           End If
                                                       End While
                                                   Catch ex As Exception
