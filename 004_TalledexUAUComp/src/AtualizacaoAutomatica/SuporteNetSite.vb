@@ -137,7 +137,7 @@ Namespace AtualizacaoAutomatica
                 End If
 
             Else
-                dataReferenciaFinal = New Date(Now.Year, Now.Month, Now.Day)
+                If dataReferenciaFinal = Nothing Then dataReferenciaFinal = New Date(Now.Year, Now.Month, Now.Day)
 
 
                 If chaveAtualizacao.Equals("ControleCobrancaBancaria") Or chaveAtualizacao.Equals("FormularioEstrutCons_Delete") Or chaveAtualizacao.Equals("FormularioEstrutCons_Insert") Then
