@@ -646,19 +646,21 @@ Partial Public Class BoletimMedicao
     ''' <param name="confirmou"></param>
     Public Sub IdentificarItensNaoAplicado(confirmou As Boolean)
         Dim itensNaoAplicados As New List(Of UAU.Comp.ItensVinculadosContrato)
+        Dim listaAcumulada As New List(Of UAU.Comp.ItensVinculadosContrato)
 
         Try
             ' With confirmation, a service counts when every one of its material entries has
-            ' qtdeAplic of 0 or less. Each match replaces the list instead of adding to it, so
-            ' after the loop the list holds only the materials of the last matching service. A
-            ' service with no material entries matches and sets an empty list. When nothing
-            ' matches, the list keeps its earlier contents.
+            ' qtdeAplic of 0 or less. The materials of every matching service are gathered into
+            ' one new list, which replaces the earlier contents. A service with no material
+            ' entries matches and adds nothing. When nothing matches, the list keeps its earlier
+            ' contents.
             If confirmou Then
                 'Itens de serviço cujos itens de material vinculados estão todos com qtde aplicada zerada
                 For Each item In _ListaItensContratoServ
                     itensNaoAplicados = _ListaItensContratoMat.FindAll(Function(x) x.itemServ = item.item And x.qtdeAplic <= 0)
                     If itensNaoAplicados.Count = _ListaItensContratoMat.FindAll(Function(x) x.itemServ = item.item).Count Then
-                        _ListaItensNaoAplicados = itensNaoAplicados
+                        listaAcumulada.AddRange(itensNaoAplicados)
+                        _ListaItensNaoAplicados = listaAcumulada
                     End If
                 Next
             Else
@@ -1168,7 +1170,7 @@ Partial Public Class BoletimMedicao
                                   ON AcompExecContrato.Empresa_aec = ItensContratoVinculoAcomp.Empresa_icva 
                                   AND AcompExecContrato.Contrato_aec = ItensContratoVinculoAcomp.Contrato_icva 
                                   AND AcompExecContrato.Cod_aec = ItensContratoVinculoAcomp.CodMatAec_icva
-                              WHERE NumIcv_icva = {0} AND codMed_aec IS NOT NULL ", numIcv))
+                              WHERE NumIcv_icva = {0} AND COALESCE(codMed_aec,0) > 0 ", numIcv))
 
             qryAplic.loadDefaultView(strSql.ToString)
 
