@@ -449,7 +449,7 @@ Namespace Boletos
                 'Quebra fisica para impedir quebras de linhas "erradas" no formulario
                 While InStr(textoOriginal, vbCrLf) > 0
                     Dim posicao As Int32 = InStr(textoOriginal, vbCrLf)
-                    Dim linha As Int32 = posicao \ numeroCaracteres
+                    Dim linha As Int32 = (posicao - 1) \ numeroCaracteres
                     linha = numeroCaracteres - (posicao - (linha * numeroCaracteres)) + 1
 
                     ' The format "{0,N:S}" right-aligns one space in a width of N, which gives N
