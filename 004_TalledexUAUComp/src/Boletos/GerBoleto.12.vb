@@ -3,8 +3,8 @@ Namespace Boletos
 
         ''' <summary>
         ''' Maps a bank code and a requested change to an issued slip to that bank's remittance
-        ''' occurrence code. Gives 0 when the operation is not a defined member of the enum or the
-        ''' bank code is not listed.
+        ''' occurrence code. Gives 0 when the operation is not a defined member of the enum, the
+        ''' bank code is not listed or the bank does not list the operation.
         ''' </summary>
         Public Function ObtenhaCodigoDeOcorrenciaBancaria(codigoDoBanco As Integer, codigoOperacao As EnumeradoresBoleto.Operacao) As Integer
             ' Both tables are rebuilt on every call, so nothing here persists between calls or is
@@ -171,8 +171,9 @@ Namespace Boletos
                     operadores.Add(EnumeradoresBoleto.Operacao.AlterarNumeroControle, QuantidadeDeCaracteresLinhaDigitavelSemPontoeSemEspaco)
                     bancos.Add(594, operadores)
 
-                    ' A bank code that is not listed falls through to the 0 below.
-                    If bancos.ContainsKey(codigoDoBanco) Then
+                    ' A bank code that is not listed, or an operation the bank does not list, falls
+                    ' through to the 0 below.
+                    If bancos.ContainsKey(codigoDoBanco) AndAlso bancos(codigoDoBanco).ContainsKey(codigoOperacao) Then
                         Return bancos(codigoDoBanco)(codigoOperacao)
                     End If
 
