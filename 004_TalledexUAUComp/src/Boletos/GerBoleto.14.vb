@@ -400,7 +400,7 @@ Partial Public Class GerBoleto
             Dim possuiCarenciaDoBoleto As Boolean = True
 
             If concederDesconto Then
-                Dim rp As New Boleto()
+                Using rp As New Boleto()
                 Dim dataVencimentoBoleto As Date
                 Dim seuNumSql As String = Replace(seuNum, "'", "''")
 
@@ -423,6 +423,8 @@ Partial Public Class GerBoleto
                 End If
 
                 possuiCarenciaDoBoleto = NovaDataVencimentoBoletoDentroCarenciaDesconto(empresa, dataVencimentoBoleto, dataVencimentoNovo)
+                rs.Close()
+                End Using
             End If
 
             Return possuiCarenciaDoBoleto
@@ -449,7 +451,7 @@ Partial Public Class GerBoleto
             ' below.
             Dim concederDesconto As Boolean
             If ConcederDescontoMultaJurosAoAlterarVencimentoBoleto(empresa) Then
-                Dim rp As New Boleto()
+                Using rp As New Boleto()
                 Dim dataVencimentoBoleto As Date
                 Dim seuNumSql As String = Replace(seuNum, "'", "''")
 
@@ -471,6 +473,8 @@ Partial Public Class GerBoleto
                 End If
 
                 concederDesconto = NovaDataVencimentoBoletoDentroCarenciaDesconto(empresa, dataVencimentoBoleto, dataVencimentoNovo)
+                rs.Close()
+                End Using
             End If
 
             Dim dataCarencia As Date = CalcularDataDeCarencia(dataVencimentoAtual, diasDeCarencia)
