@@ -135,7 +135,9 @@ Namespace Boletos
 
                 rs = bo.LoadSqlRecordset(sQuery)
 
-                Return Not rs.EOF
+                Dim temNossoNumero As Boolean = Not rs.EOF
+                rs.Close()
+                Return temNossoNumero
 
             Catch ex As Exception
                 Throw
@@ -156,7 +158,9 @@ Namespace Boletos
                 ' status filter.
                 sQuery = String.Format(" SELECT SeuNum_Bol FROM Boleto WHERE SeuNum_Bol = {0} AND Banco_Bol = {1}", Long.Parse(seuNumero), banco)
                 rs = bo.ExecuteSql(sQuery)
-                Return Not rs.EOF
+                Dim existe As Boolean = Not rs.EOF
+                rs.Close()
+                Return existe
 
             Catch ex As Exception
                 Throw
@@ -209,6 +213,7 @@ Namespace Boletos
                         tipoModalidade = 0
                     End If
                 End If
+                rs.Close()
             Catch ex As Exception
                 Throw
             End Try
@@ -338,6 +343,13 @@ Namespace Boletos
                                                           param(coluna.seuNumeroAtual),
                                                           param(coluna.seuNumeroNovo)))
 
+                        ElseIf (listaDeBoletosAlterar.Any(Function(p As Array) CStr(p(coluna.banco)) = CStr(param(coluna.banco)) AndAlso Long.Parse(p(coluna.seuNumeroNovo)) = Long.Parse(param(coluna.seuNumeroNovo)) AndAlso Long.Parse(p(coluna.seuNumeroAtual)) <> Long.Parse(param(coluna.seuNumeroAtual)))) Then
+
+                            resultado.AddMensagem(String.Format("ERRO:Nosso nº. banco: {0}/{1} não foi alterado para {2}, novo número já informado para outro boleto da lista.",
+                                                            param(coluna.banco),
+                                                            param(coluna.seuNumeroAtual),
+                                                            param(coluna.seuNumeroNovo)))
+
                         ElseIf (Not ExisteNumeroBoletoOriginalNaLista(param(coluna.banco), param(coluna.seuNumeroAtual), listaDeBoletosAlterar)) Then
 
                             listaDeBoletosAlterar.Add(param)
@@ -354,8 +366,9 @@ Namespace Boletos
                     Dim bo As New Talledex.UAU.Repositorio.Boleto
 
                     ' Checking of RecebAuto and BoletoMensagemDetalhe against Boleto is turned off
-                    ' for the whole loop. It is turned back on only after every slip has been
-                    ' processed.
+                    ' for the whole loop. It is turned back on after the loop, also when a slip
+                    ' fails.
+                    Try
                     bo.ExecuteSql(Me.DesabilitarFKRecebAuto())
                     bo.ExecuteSql(Me.DesabilitarFKBoletoMensagemDetalhe())
 
@@ -405,8 +418,10 @@ Namespace Boletos
 
                     Next
 
+                    Finally
                     bo.ExecuteSql(Me.HabilitarFKRecebAuto())
                     bo.ExecuteSql(Me.HabilitarFKBoletoMensagemDetalhe())
+                    End Try
                 End If
 
                 Return resultado
