@@ -49,6 +49,7 @@ Namespace Boletos
                 _numControlEntidade.UltimoNum_Nc = MetodosGerais.Dbl(seuNumero)
                 _numControl_Repo.Insert(_numControlEntidade)
             ElseIf _numControlEntidade.UltimoNum_Nc < MetodosGerais.Dbl(seuNumero) Then
+                _numControlEntidade.UltimoNum_Nc = MetodosGerais.Dbl(seuNumero)
                 _numControl_Repo.Alter(_numControlEntidade)
             End If
         End Sub
@@ -212,7 +213,7 @@ Namespace Boletos
                            "     , RecebAutoConfirmado_1.ValRes_Rea, RecebAutoConfirmado_1.DataGera_REa, RecebAutoConfirmado_1.NumArq_Rea, RecebAutoConfirmado_1.Antecipado_Rea     " &
                            "     , RecebAutoConfirmado_1.StatusCarteira_Rea, RecebAutoConfirmado_1.UsrCad_Rea, RecebAutoConfirmado_1.UsrAlt_Rea, RecebAutoConfirmado_1.OcorrenciaExclusao_Rea     " &
                            "     , RecebAutoConfirmado_1.DataExclusao_Rea, RecebAutoConfirmado_1.DataEmis_Rea, RecebAutoConfirmado_1.ValDesc_Rea, RecebAutoConfirmado_1.StatusConstrugiro_Rea     " &
-                           "     , SCOPE_IDENTITY(), RecebAutoConfirmado_1.ValDescontoCondicional_Rea, RecebAutoConfirmado_1.DataLimiteDescCond_Rea " &
+                           String.Format("     , (SELECT MAX(Num_Bol) FROM BoletoConfirmado WHERE SeuNum_Bol = {0} And Banco_Bol = {1} And Empresa_Bol = RecebAutoConfirmado_1.Empresa_Rea), RecebAutoConfirmado_1.ValDescontoCondicional_Rea, RecebAutoConfirmado_1.DataLimiteDescCond_Rea ", seuNumeroNovo, banco) &
                            " " &
                            " FROM   RecebAutoConfirmado  AS RecebAutoConfirmado_1 " &
                            " INNER JOIN   RecebAuto " &
@@ -259,7 +260,7 @@ Namespace Boletos
             sql = String.Format("SELECT MAX(NumBol_Rea) AS NumBol_Rea FROM RecebAutoConfirmado WHERE SeuNum_Rea = {0} And Banco_Rea = {1} And Status_Rea = 0", seuNumeroNovo, banco)
             _rstBoleto = _boleto.ExecuteSql(sql)
             numBolGerado = 1
-            If Not _rstBoleto.EOF Then
+            If Not _rstBoleto.EOF AndAlso Not IsDBNull(_rstBoleto.Fields(0).Value) Then
                 numBolGerado = CLng(_rstBoleto.Fields(0).Value)
             End If
 
@@ -388,16 +389,16 @@ Namespace Boletos
             Try
                 resultado.Sucesso = False
                 Dim data As Date
-                ' Date.TryParse uses the current culture, and so does CDate below for the bounds.
+                ' Date.TryParse uses the current culture; the bounds below do not depend on it.
                 If Date.TryParse(dataVencimentoBoleto, data) = False Then
                     resultado.Mensagem = "Data inválida"
                     Return resultado
                 End If
-                ' The bounds are written day-first, matching the remarks, and are parsed at run
-                ' time. Both ends are inclusive. The end bound is the last second of its day, so
+                ' The bounds match the remarks and are built from year, month and day. Both ends
+                ' are inclusive. The end bound is the last second of its day, so
                 ' any time on 13 Oct 2049 passes.
-                Dim dataFatorInicio As Date = CDate("#07/10/1997 00:00:00#")
-                Dim dataFatoFim As Date = CDate("#13/10/2049 23:59:59#")
+                Dim dataFatorInicio As Date = New Date(1997, 10, 7, 0, 0, 0)
+                Dim dataFatoFim As Date = New Date(2049, 10, 13, 23, 59, 59)
                 If data >= dataFatorInicio AndAlso data <= dataFatoFim Then
                     resultado.Sucesso = True
                 End If
