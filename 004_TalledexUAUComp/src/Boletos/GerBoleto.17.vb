@@ -217,6 +217,7 @@ ORDER BY PixTransacaoParcela.DataVencimento_Ptcp DESC;"
         ' An UPDATE is used when the setting exists and an INSERT otherwise. Either way, the
         ' stored value is the server's GETDATE().
         If Not rst.EOF Then
+          sql = New StringBuilder
           sql.AppendLine(" UPDATE ConfigGerais SET                         ")
           sql.AppendLine(" valor_cfg = GETDATE()                          ")
           sql.AppendLine(" WHERE configuracao_cfg = 'DataExcluiuBoletosExpirados'                 ")
