@@ -214,7 +214,7 @@ Namespace Boletos
                     sql.AppendLine("                        AND PropostaRecebAuto.NumParcPpar_rea = PropostaParcela.NumParc_ppar	    ")
                     sql.AppendLine("                        AND PropostaRecebAuto.NumParcGerPpar_rea = PropostaParcela.NumParcGer_ppar	")
                     sql.AppendLine("                   INNER JOIN (					                        ")
-                    sql.AppendLine("                            SELECT PropostaVenda.Empresa_pven,			")
+                    sql.AppendLine("                            SELECT DISTINCT PropostaVenda.Empresa_pven,			")
                     sql.AppendLine("                                   PropostaVenda.Obra_pven,				")
                     sql.AppendLine("                                   PropostaVenda.NumProp_pven,			")
                     sql.AppendLine("                                   PropostaRecebAutoConfirmado.NumParcPpar_rea,		")
