@@ -92,7 +92,7 @@ Partial Public Class GerBoleto
             strSql.Append("  , COALESCE(PropostaParcela.TotParc_ppar, PropostaRecebAutoConfirmado.NumParcPpar_Rea) AS TotParc_Rec, PropostaRecebAutoConfirmado.NumParcGerPpar_Rea AS NumParcGer_Rec ")
             strSql.Append("  , 0 AS OrigemCusta_Rec, BoletoConfirmado.NumPcb_bol AS NumPcb_Rec, NULL AS Obs_rec ")
             strSql.Append("  , BoletoConfirmado.ClienteVen_Bol AS Cliente_CVen ")
-            strSql.Append("  , 'E' AS IntExt_Ven, COALESCE(PropostaVenda.Multa_pven, 0) AS multa_Ven, COALESCE(PropostaVenda.Juros_pven, 0) AS Juros_Ven ")
+            strSql.Append("  , 'E' AS IntExt_Ven, COALESCE((PropostaVenda.Multa_pven/100), 0) AS multa_Ven, COALESCE(PropostaVenda.Juros_pven, 0) AS Juros_Ven ")
             strSql.Append("  , NULL AS Empresa_vvc, NULL AS Obra_vvc, NULL AS NumVend_vvc ")
             strSql.Append("  , BoletoConfirmado.SeuNum_Bol, BoletoConfirmado.Banco_Bol, BoletoConfirmado.ContaBanco_Bol, BoletoConfirmado.AgCodCed_Bol ")
             strSql.Append("  , BoletoConfirmado.DataVenc_Bol, BoletoConfirmado.Instrucao_Bol, BoletoConfirmado.ValDiaAtraso_Bol, BoletoConfirmado.ValDoc_Bol ")
