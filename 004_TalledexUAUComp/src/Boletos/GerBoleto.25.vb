@@ -47,12 +47,12 @@ Namespace Boletos
             Dim retornoNumeroTaxa As Integer
 
             Try
-                Dim gerNumControl As New GerNumControl
-
                 Dim numControleTaxaBoleto = MontarChaveNumControlTaxaBoleto(obra, venda)
 
                 Dim r As Double
-                r = gerNumControl.GeraNumControl(numControleTaxaBoleto, empresa)
+                Using gerNumControl As New GerNumControl
+                    r = gerNumControl.GeraNumControl(numControleTaxaBoleto, empresa)
+                End Using
 
                 If r = 0 Then
                     r = 1
@@ -338,7 +338,7 @@ WHERE  TaxaBoleto.Empresa_Txb = {0}
                         cpfNumerico = String.Format("{0}{1}", cpfNumerico, c)
                     End If
                 Next
-                valorSenha = String.Format("{0}{1}", valorSenha, cpfNumerico.Substring(0, nPrimeirosCaracteresNome))
+                valorSenha = String.Format("{0}{1}", valorSenha, cpfNumerico.Substring(0, Math.Min(nPrimeirosCaracteresNome, cpfNumerico.Length)))
             End If
 
             Return valorSenha
@@ -373,6 +373,7 @@ WHERE  TaxaBoleto.Empresa_Txb = {0}
             Dim boletosOrdenados = OrdenarGrupos(boletosAgrupados)
 
             Dim tabelaTemporariaNome = CriarTabelaTemporariaBoletoIntermediario()
+            Try
 
             Dim servicoPjBank As New ServicoPJBank()
 
@@ -421,9 +422,10 @@ WHERE  TaxaBoleto.Empresa_Txb = {0}
                 resumoResultado.AppendLine(linha)
             Next
 
-            ExcluirTabelaTemporaria(tabelaTemporariaNome)
-
             logResultado = resumoResultado.ToString()
+            Finally
+                ExcluirTabelaTemporaria(tabelaTemporariaNome)
+            End Try
         End Sub
 
         Private Function AgruparBoletos(registros As String) As Dictionary(Of String, List(Of Integer))
@@ -472,11 +474,11 @@ WHERE  TaxaBoleto.Empresa_Txb = {0}
 
                 Dim empresa As Integer = Integer.Parse(chaves(0))
                 Dim padrao As Integer = Integer.Parse(chaves(1))
-                Dim nomeCliente As String = chaves(2)
-                Dim numeroParcela As Integer = Integer.Parse(chaves(3))
+                Dim nomeCliente As String = chaves(6)
+                Dim numeroParcela As Integer = Integer.Parse(chaves(5))
                 Dim nomeEmpresa As String = chaves(4)
-                Dim numeroVenda As Integer = chaves(5)
-                Dim obra As String = chaves(6)
+                Dim numeroVenda As Integer = chaves(3)
+                Dim obra As String = chaves(2)
 
                 Dim boletos = pair.Value
                 Dim limite = 120
