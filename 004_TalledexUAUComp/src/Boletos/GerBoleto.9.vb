@@ -252,7 +252,7 @@ Namespace Boletos
                     codigoDeBarras += DateDiff(DateInterval.Day, DateSerial(1997, 10, 7), dataVenc.Date).ToString("0000")
 
                 Else
-                    dataVenc = CDate("#07/10/1997 00:00:00#")
+                    dataVenc = DateSerial(1997, 10, 7)
                     codigoDeBarras += DateDiff(DateInterval.Day, DateSerial(1997, 10, 7), dataVenc.Date).ToString("0000")
 
                 End If
@@ -614,6 +614,8 @@ Namespace Boletos
             Dim contador As Integer = 0
 
             Try
+
+                If texto.Length = 0 Then Return texto
 
                 ' Both branches do the same thing: every CR becomes a space. The search starts at
                 ' index 1, so a CR found only at index 0 is left for the final Trim.
