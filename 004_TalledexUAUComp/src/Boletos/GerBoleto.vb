@@ -88,14 +88,14 @@ Namespace Boletos
                             VALUES
                             ({0}, {1}, '{2}', '{3}', {4}, '{5}', {6}, {7}, {8}, '{9}')",
                                            banco,
-                                           seuNumero,
+                                           ValorNumericoSql(seuNumero),
                                            Replace(pixCopiaCola, "'", "''"),
                                            Replace(chaveEmissor, "'", "''"),
                                            dataCadastro,
                                            Replace(usuarioCadastrado, "'", "''"),
-                                           codClienteDevedor,
-                                           codEmpresaCredor,
-                                           padraoCobranca,
+                                           ValorNumericoSql(codClienteDevedor),
+                                           ValorNumericoSql(codEmpresaCredor),
+                                           ValorNumericoSql(padraoCobranca),
                                            Replace(txId, "'", "''")))
                 Else
                     _insertSqlBoletoHibrido.Append(String.Format("INSERT INTO BoletoHibrido
@@ -103,13 +103,13 @@ Namespace Boletos
                             VALUES
                             ({0}, {1}, '{2}', {3}, '{4}', {5}, {6}, {7}, '{8}')",
                                                    banco,
-                                                   seuNumero,
+                                                   ValorNumericoSql(seuNumero),
                                                    Replace(chaveEmissor, "'", "''"),
                                                    dataCadastro,
                                                    Replace(usuarioCadastrado, "'", "''"),
-                                                   codClienteDevedor,
-                                                   codEmpresaCredor,
-                                                   padraoCobranca,
+                                                   ValorNumericoSql(codClienteDevedor),
+                                                   ValorNumericoSql(codEmpresaCredor),
+                                                   ValorNumericoSql(padraoCobranca),
                                                    Replace(txId, "'", "''")))
                 End If
 
@@ -121,6 +121,14 @@ Namespace Boletos
                 Throw
             End Try
         End Sub
+
+        Private Function ValorNumericoSql(valor As String) As String
+            Dim numero As Decimal
+            If Decimal.TryParse(valor, System.Globalization.NumberStyles.AllowLeadingSign Or System.Globalization.NumberStyles.AllowDecimalPoint, System.Globalization.CultureInfo.InvariantCulture, numero) Then
+                Return valor
+            End If
+            Return "'" & Replace(valor, "'", "''") & "'"
+        End Function
 
     End Class
 End Namespace
