@@ -165,7 +165,7 @@ Public Class CalculoDeducaoComissaoDetalhado
         Try
             Dim comissaoPardesc As New ComissaoParcelasDesconsiderar
 
-            Dim strSQL As String = String.Format("SELECT Num_cpd AS Codigo, Parcelas.Tipo_par AS Tipo
+            Dim strSQL As String = String.Format("SELECT Num_cpd AS Codigo, p.Tipo_par AS Tipo
                     FROM   ComissaoParcelasDesconsiderar     AS cpd
 		                    INNER JOIN Parcelas AS p
 		                    ON  p.Tipo_par = cpd.TipoPar_cpd
