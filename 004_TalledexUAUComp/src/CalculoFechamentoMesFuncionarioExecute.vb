@@ -55,8 +55,12 @@ Public Class CalculoFechamentoMesFuncionarioExecute
             ' With a valid leave in the period the balance is not taken from the row. If monthly
             ' earnings exist, the balance is replaced later anyway.
             HorasExtras.curValSaldoDev = row.Item("ValSaldoDev_CapRh")
+        Else
+            HorasExtras.curValSaldoDev = 0
         End If
 
+        HorasExtras.curAcumExtra = 0
+        HorasExtras.dblQtdeExtraAcum = 0
         Dim lstRubricasAcumuladas = TabelaRubricasHorasExtra.GetAcumuladoMesDoFuncionario(row.Item("Num_CapRH"))
         If lstRubricasAcumuladas IsNot Nothing AndAlso lstRubricasAcumuladas.Count > 0 Then
             ' Items run concurrently, so PreencheAcumuladoExtra takes a lock on HorasExtras before
@@ -140,6 +144,17 @@ Public Class CalculoFechamentoMesFuncionarioExecute
             ' mode (0).
             AtualizaOcorrencias(0, row.Item("CodPesSind_CapRh"), row.Item("Num_CapRH"), row.Item("Empresa_CapEmp"))
 
+        Else
+            HorasExtras.curAcumSalario = 0
+            HorasExtras.curAcumCOMPLEMENTO = 0
+            HorasExtras.curAcumDSRComissao = 0
+            HorasExtras.curAcumDSRTarefa = 0
+            HorasExtras.curAcumDSRExtra = 0
+            HorasExtras.curAcumCOMISSAO = 0
+            HorasExtras.curAcumTAREFA = 0
+            HorasExtras.curAcumEventoSalario = 0
+            HorasExtras.curAcumFERIAS = 0
+            HorasExtras.cur13Acum = 0
         End If
 
         ' Every total is floored at zero whether or not earnings were found, and before rounding,
