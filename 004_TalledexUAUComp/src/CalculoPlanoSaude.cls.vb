@@ -56,6 +56,7 @@ Public Class CalculoPlanoSaude
 
 #Region "Campos"
     Private _Rubricas As Dictionary(Of Integer, Boolean) = New Dictionary(Of Integer, Boolean)
+    Private _RubricasAtivas As Dictionary(Of String, Boolean) = New Dictionary(Of String, Boolean)
     Private _RelatorioErros As Dictionary(Of Integer, List(Of ErroFuncionario)) = New Dictionary(Of Integer, List(Of ErroFuncionario))
     Private _Empresa As Integer
     Private _Obra As String
@@ -70,6 +71,7 @@ Public Class CalculoPlanoSaude
 
     Protected _Resultado As ResultadoExecucao
     Private _NomeFuncionario As String
+    Private _CodigoNomeFuncionario As Integer
 
     ''' <summary>
     ''' This runs the calculation inside one transaction and raises RegistrarCalculoPlanoSaude once
@@ -591,14 +593,14 @@ Public Class CalculoPlanoSaude
     Private Function ProvDescAtivo(codigoRubrica As Integer, funcionario As Integer) As Boolean
         Try
             Dim provDesc As GerProventoDesconto = New GerProventoDesconto()
-            ' Results are cached per instance by rubric code alone, shared with
-            ' ProvDescAtivoEmpresa. A later call reuses the stored answer even when funcionario or
-            ' _Empresa differ.
-            If Not _Rubricas.ContainsKey(codigoRubrica) Then
+            ' Results are cached per instance by rubric code, _Empresa and funcionario, apart
+            ' from ProvDescAtivoEmpresa.
+            Dim chave As String = String.Format("F|{0}|{1}|{2}", codigoRubrica, _Empresa, funcionario)
+            If Not _RubricasAtivas.ContainsKey(chave) Then
                 Dim ativa = provDesc.ExisteProvDescAtivo(codigoRubrica, _Empresa, funcionario)
-                _Rubricas.Add(codigoRubrica, CBool(ativa))
+                _RubricasAtivas.Add(chave, CBool(ativa))
             End If
-            Return _Rubricas(codigoRubrica)
+            Return _RubricasAtivas(chave)
         Catch ex As Exception
             Throw
         End Try
@@ -657,16 +659,12 @@ Public Class CalculoPlanoSaude
                     mensagem = CStr(IIf(item.CodigoRubricaEmpresa = 0, "Não existe rubrica cadastrada para a empresa no plano de saúde", String.Format("A rubrica com o código {0} se encontra inativa ou não cadastrada para a empresa no plano de saúde.", item.CodigoRubricaEmpresa)))
             End Select
 
-            ' The report is emptied so that the returned text holds only this error.
-            ' AdicionaErroFuncionario recreates the dictionary, and RetornaRelatorioErros then
-            ' shows only errors added from here on.
-            _RelatorioErros = Nothing
-
+            ' The returned text holds only this error, while the report keeps every error.
             AdicionaErroFuncionario(tipoErro, capacitacao, mensagem, dependente.Nome_pes)
 
-            For Each erros In _RelatorioErros.Values
-                erros.ForEach(Sub(f) stb.AppendLine(String.Format(" {0} -|{1} -|{2} -|{3} ", f.CodigoFuncionario, f.Beneficiario, f.EmpresaObra, f.Mensagem)))
-            Next
+            Dim erros = _RelatorioErros(tipoErro)
+            Dim f = erros(erros.Count - 1)
+            stb.AppendLine(String.Format(" {0} -|{1} -|{2} -|{3} ", f.CodigoFuncionario, f.Beneficiario, f.EmpresaObra, f.Mensagem))
 
             Return stb.ToString
         Catch ex As Exception
@@ -702,13 +700,14 @@ Public Class CalculoPlanoSaude
     Private Function ProvDescAtivoEmpresa(codigoRubrica As Integer) As Boolean
         Try
             Dim provDesc As GerProventoDesconto = New GerProventoDesconto()
-            ' Shares its cache with ProvDescAtivo: whichever check first sees a code decides the
-            ' answer for both.
-            If Not _Rubricas.ContainsKey(codigoRubrica) Then
+            ' Results are cached per instance by rubric code and _Empresa, apart from
+            ' ProvDescAtivo.
+            Dim chave As String = String.Format("E|{0}|{1}", codigoRubrica, _Empresa)
+            If Not _RubricasAtivas.ContainsKey(chave) Then
                 Dim ativa = provDesc.ExisteProvDescAtivoEmpresa(codigoRubrica, _Empresa)
-                _Rubricas.Add(codigoRubrica, CBool(ativa))
+                _RubricasAtivas.Add(chave, CBool(ativa))
             End If
-            Return _Rubricas(codigoRubrica)
+            Return _RubricasAtivas(chave)
         Catch ex As Exception
             Throw
         End Try
@@ -724,13 +723,14 @@ Public Class CalculoPlanoSaude
     End Property
 
     ''' <summary>
-    ''' The name is loaded on the first call only. The codigo of later calls is not looked at.
+    ''' The name is loaded again whenever the codigo differs from the last one loaded.
     ''' </summary>
     Public ReadOnly Property NomeFuncionario(codigo As Integer) As String
         Get
-            If String.IsNullOrEmpty(_NomeFuncionario) Then
+            If String.IsNullOrEmpty(_NomeFuncionario) OrElse _CodigoNomeFuncionario <> codigo Then
                 Dim gerFunc As GerCapacitacao = New GerCapacitacao()
                 _NomeFuncionario = gerFunc.RetornaNomeFuncionario(codigo)
+                _CodigoNomeFuncionario = codigo
             End If
 
             Return _NomeFuncionario
