@@ -18,8 +18,8 @@ Public Class CalculoPlanoSaudeFerias
 
         resultado = CalculaValoresPlanoSaude(capacitacao, mesFolha, EnLocalCalculo.Ferias, usuario, quantidadeDiasFerias, 0, 0, 0)
 
-        ' When nothing is calculated, EventosCalculo keeps the value from the previous call, or
-        ' Nothing on the first call.
+        ' When nothing is calculated, EventosCalculo returns Nothing.
+        _EventosCalculados = Nothing
         If resultado.Count > 0 Then
 
             resultado.ForEach(Sub(i)
