@@ -846,7 +846,7 @@ Public Class CalculosViabilidade
         Try
             Dim oUnidEmpreend As New UnidadeEmpreend
             Dim sqlFormule As New Text.StringBuilder
-            Dim isent As Double = BuscaPercentualPremissa(2, numCenario, numEmpresa, codEmpreend, numContEmpree, "Isenção Estacionamento") / 100
+            Dim isent As Double = BuscaPercentualPremissa(2, numCenario, numEmpresa, codEmpreend, numContEmpree, "Isenção Estacionamento")
             ' Type 0 is quantity × area × price; for example, 4 units of 50 at 8,000 give
             ' 1,600,000. Type 1 ignores quantity. Type 2 uses quantity × RotatividadeEst_UnE × 30
             ' × price, less the exemption part. COALESCE turns missing values into 0, so a unit
@@ -1181,15 +1181,15 @@ Public Class CalculosViabilidade
                                            .Porc_Per = .Valor_Per / ValorTotalCategoria(parcelaGeral, .NumCatSet_Per, .NumBloco_Per)
                                    }).ToList()
 
-                ' PorcPerm_set is divided by 100 in the deduction below, so a value of 10 reduces
-                ' a 50,000 period to 45,000.
+                ' PorcPerm_set is used as a fraction in the deduction below, so a value of 0.1
+                ' reduces a 50,000 period to 45,000.
                 For Each oPeriodoAux In listaPeriodoAux
                     'Aqui no caso tem algo que não está de acorde. Isso porque o periodo está sendo atrelado a um bloco
                     'E o sequencial eu não estou levando em consideração. Justamente pelo fato de que se eu insiro um valor com base no VGV
                     'Os valores padronizados irão somar duas vezes. Pois estou considerando os blocos individualmente pelo seu sequencial
                     'Mas se eu estou gerando um valor padronizado ele não está individualizado por bloco. A solução óbvia seria zerar o sequencial de blocos ao gerar 
                     'Ou inserir valores nesse campo que indique padronização.
-                    If usarPermuta Then oPeriodoAux.Valor_Per = oPeriodoAux.Valor_Per - (oPeriodoAux.Valor_Per * (oSetViab.PorcPerm_set / 100))
+                    If usarPermuta Then oPeriodoAux.Valor_Per = oPeriodoAux.Valor_Per - (oPeriodoAux.Valor_Per * oSetViab.PorcPerm_set)
 
                     ' Only the last write's outcome is returned.
                     resultadoExec = gerCenario.GravarValorPeriodoSet(oPeriodoAux)
