@@ -237,8 +237,8 @@ Namespace ClassesXML.ReimpressaoBoletoOffline
     End Class
 
     ''' <summary>
-    ''' Type of extra charge with its own charge flags. CobrarCorrecao must be assigned before an
-    ''' instance built in code is serialized.
+    ''' Type of extra charge with its own charge flags. CobrarCorrecao reads as 0 until it is
+    ''' assigned.
     ''' </summary>
     Public Class CustasTipoXML
 
@@ -266,15 +266,15 @@ Namespace ClassesXML.ReimpressaoBoletoOffline
         <XmlElement(Form:=XmlSchemaForm.Unqualified)>
         Public Property AtInat As Byte
         ''' <summary>
-        ''' The getter reads .Value of a nullable field, so it throws InvalidOperationException
-        ''' until something has been assigned. XmlSerializer reads every public property when
-        ''' writing, so a new instance must have CobrarCorrecao set before it is serialized. A file
+        ''' The getter reads the nullable field with GetValueOrDefault, so it returns 0 until
+        ''' something has been assigned. XmlSerializer reads every public property when
+        ''' writing, so a new instance without CobrarCorrecao set is written with 0. A file
         ''' read without this element leaves the field as Nothing, and the same rule applies.
         ''' </summary>
         <XmlElement(Form:=XmlSchemaForm.Unqualified)>
         Public Property CobrarCorrecao As Byte
             Get
-                Return _CobrarCorrecao.Value
+                Return _CobrarCorrecao.GetValueOrDefault()
             End Get
             Set(value As Byte)
                 _CobrarCorrecao = value
