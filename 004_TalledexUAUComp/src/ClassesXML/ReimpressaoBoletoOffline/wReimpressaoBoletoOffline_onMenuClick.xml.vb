@@ -271,9 +271,8 @@ Namespace ClassesXML.ReimpressaoBoletoOffline
         <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, DataType:="date")>
         Public Property DataCorrecao() As Date
             Get
-                ' Reading before any assignment throws InvalidOperationException. Serializing a
-                ' slip therefore needs DataCorrecao set first.
-                Return Me._DataCorrecao.Value
+                ' Reading before any assignment returns Date.MinValue.
+                Return Me._DataCorrecao.GetValueOrDefault()
             End Get
             Set(value As Date)
                 Me._DataCorrecao = value
@@ -406,9 +405,8 @@ Namespace ClassesXML.ReimpressaoBoletoOffline
         <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, DataType:="date")>
         Public Property DataAlteracao() As Date
             Get
-                ' Throws InvalidOperationException if never assigned, so serializing a slip needs
-                ' DataAlteracao set first.
-                Return Me._DataAlteracao.Value
+                ' Returns Date.MinValue if never assigned.
+                Return Me._DataAlteracao.GetValueOrDefault()
             End Get
             Set(value As Date)
                 Me._DataAlteracao = value
