@@ -38,7 +38,7 @@ Public Class Compactador
         Dim writer As New StreamWriter(write, encoder)
         ' sistema de codificação
         writer.Write(conteudo)
-        writer.Flush()
+        writer.Close()
         bufferSaida = memoryBuffer.ToArray
         Return bufferSaida
     End Function
@@ -66,7 +66,7 @@ Public Class Compactador
         Next
         Dim SWB As New System.IO.StreamWriter(write, System.Text.Encoding.Default)
         'sistema de codificação
-        SWB.Flush()
+        SWB.Close()
         bufferSaida = memoryBuffer.ToArray
         Return bufferSaida
     End Function
@@ -109,6 +109,7 @@ Public Class Compactador
             ' contract.
             Dim objSer = New DataContractSerializer(contrato.Item.GetType)
             objSer.WriteObject(zipMemoryBuffer, contrato.Item)
+            zipMemoryBuffer.Close()
             ' ToArray copies the bytes before Finally closes the stream.
             Return memoryBuffer.ToArray
         Catch ex As Exception
