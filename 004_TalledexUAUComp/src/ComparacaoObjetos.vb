@@ -23,7 +23,7 @@ Public Class ComparacaoObjetos
             ' where the boxed value shows as T or Nothing.
             Return New String() {"System.SByte", "System.String", "System.Decimal", "System.Int32", "System.DateTime",
                                  "System.Boolean", "System.Byte", "System.Char", "System.Double", "System.Int64",
-                                 "System.Int16", "System.UInt16", "System.UInt32", "System.UInt64"}
+                                 "System.Int16", "System.UInt16", "System.UInt32", "System.UInt64", "System.Single"}
         End Get
     End Property
 
@@ -50,7 +50,7 @@ Public Class ComparacaoObjetos
             End If
 
             'Verifica se o tipo do objeto (ex: entrada como parâmetro int32) ou se o tipo do objeto for um coleção genérica (ex: List(of ObjEntidade))
-            If TiposPrimitivos.Contains(objetoNovo.GetType.ToString()) Then
+            If TiposPrimitivos.Contains(objetoNovo.GetType.ToString()) OrElse objetoNovo.GetType().IsEnum Then
                 'Se é uma primitiva compara os valores, caso sejam diferentes, não é preciso comparar mais nada, retorna True
                 If objetoNovo <> objetoOrigem Then
                     Return True
