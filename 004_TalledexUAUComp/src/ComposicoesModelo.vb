@@ -214,7 +214,7 @@ Public Class ComposicoesModelo
             If IsNullableType(campo.FieldType) Then
                 ' Nullable Boolean takes only 0 or 1 as numbers, e.g. 2 is rejected before
                 ' conversion.
-                If Nullable.GetUnderlyingType(campo.FieldType) = GetType(Boolean) AndAlso IsNumeric(value) AndAlso Not (New Integer() {0, 1}).Contains(CInt(value)) Then
+                If Nullable.GetUnderlyingType(campo.FieldType) = GetType(Boolean) AndAlso Not TypeOf value Is Boolean AndAlso IsNumeric(value) AndAlso Not (New Integer() {0, 1}).Contains(CInt(value)) Then
                     Return False
                 End If
 
