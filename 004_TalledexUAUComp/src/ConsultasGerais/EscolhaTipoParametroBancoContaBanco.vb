@@ -48,15 +48,15 @@ Namespace ConsultasGerais
         Public ReadOnly Property ColunasDaConsulta As ListColunaParametro
             Get
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                    Dim _coluna As New ColunaTipoParametro("Conta", "Conta_banco", 90, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Conta", "Conta_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Descrição", "Descri_banco", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Descrição", "Descri_banco", 300, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("DescriçãoBanco", "Nome_banco", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("DescriçãoBanco", "Nome_banco", 300, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Banco", "Numero_banco", 90, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Banco", "Numero_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Empresa", "Empresa_banco", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Empresa", "Empresa_banco", 300, GetType(String))
                     listaColunas.Add(_coluna)
                 End If
                 Return listaColunas
