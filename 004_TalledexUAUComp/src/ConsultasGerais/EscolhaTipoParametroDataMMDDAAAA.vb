@@ -34,7 +34,7 @@ Namespace ConsultasGerais
         Public ReadOnly Property ColunasDaConsulta As ListColunaParametro
             Get
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                    Dim _coluna As New ColunaTipoParametro("Data", "Conta_banco", 90, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Data", "Conta_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
                 End If
                 Return listaColunas
@@ -50,9 +50,9 @@ Namespace ConsultasGerais
                 If ItensSelecionados.Item(0).Valor.Contains("'") Then
                     retorno = ItensSelecionados.Item(0).Valor
                 Else
-                    ' If parsing fails, dt keeps Date's default value, so the output becomes
-                    ' '01/01/0001' rather than an error.
-                    Date.TryParse(ItensSelecionados.Item(0).Valor, dt)
+                    ' If parsing fails, an error is raised rather than a default date
+                    ' being returned.
+                    dt = Date.Parse(ItensSelecionados.Item(0).Valor)
                     ' Month comes first, so the 5th of March becomes '03/05/' plus the four-digit
                     ' year. "/" follows the current culture's date separator.
                     retorno = "'" & dt.ToString("MM/dd/yyyy") & "'"
