@@ -90,16 +90,16 @@ Partial Public Class EscolhaTipoParametroEmpresaBancoContaBanco
 
                 Dim coluna As ColunaTipoParametro
 
-                coluna = New ColunaTipoParametro("Conta", "Conta_banco", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Conta", "Conta_banco", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descrição", "Descri_banco", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descri_banco", 300, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Banco", "Numero_banco", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Banco", "Numero_banco", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Empresa", "Empresa_banco", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Empresa", "Empresa_banco", 300, GetType(String))
                 listaColunas.Add(coluna)
 
             End If
