@@ -86,7 +86,7 @@ Namespace ConsultasGerais
                     ColunaAtual.Caption = "Código"
                     ColunaAtual.DataField = "Emp_uo"
                     ColunaAtual.Largura = 90
-                    ColunaAtual.Tipo = Type.GetType("Integer")
+                    ColunaAtual.Tipo = GetType(Integer)
 
                     listaColunas.Add(ColunaAtual)
 
@@ -94,7 +94,7 @@ Namespace ConsultasGerais
                     ColunaAtual.Caption = "Descrição"
                     ColunaAtual.DataField = "Desc_emp"
                     ColunaAtual.Largura = 300
-                    ColunaAtual.Tipo = Type.GetType("String")
+                    ColunaAtual.Tipo = GetType(String)
                     listaColunas.Add(ColunaAtual)
                 End If
                 Return listaColunas
