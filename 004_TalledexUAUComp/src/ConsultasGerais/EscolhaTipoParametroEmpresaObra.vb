@@ -105,18 +105,18 @@ Namespace ConsultasGerais
                     ' Grupo is shown first but is not returned. The two returned fields are the
                     ' second and fourth columns. The widths add up to 590 (100 + 60 + 180 + 70 +
                     ' 180).
-                    Dim ColunaAtual As New ColunaTipoParametro("Grupo", "Desc_cger", 100, Type.GetType("String"))
+                    Dim ColunaAtual As New ColunaTipoParametro("Grupo", "Desc_cger", 100, Type.GetType("System.String"))
                     listaColunas.Add(ColunaAtual)
-                    ColunaAtual = New ColunaTipoParametro("Cód. Emp", "Empresa_obr", 60, Type.GetType("String"))
-                    listaColunas.Add(ColunaAtual)
-
-                    ColunaAtual = New ColunaTipoParametro("Nome Empresa", "Desc_emp", 180, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Cód. Emp", "Empresa_obr", 60, Type.GetType("System.String"))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Cód. Obra", "Cod_obr", 70, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Nome Empresa", "Desc_emp", 180, Type.GetType("System.String"))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Obra", "Descr_obr", 180, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Cód. Obra", "Cod_obr", 70, Type.GetType("System.String"))
+                    listaColunas.Add(ColunaAtual)
+
+                    ColunaAtual = New ColunaTipoParametro("Obra", "Descr_obr", 180, Type.GetType("System.String"))
                     listaColunas.Add(ColunaAtual)
                 End If
                 Return listaColunas
