@@ -68,11 +68,11 @@ Namespace ConsultasGerais
                 ' list without duplicates.
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
 
-                    Dim coluna = New ColunaTipoParametro("Código", "Cod_dvg", 90, Type.GetType("String"))
+                    Dim coluna = New ColunaTipoParametro("Código", "Cod_dvg", 90, GetType(String))
 
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Descrição", "Descr_dvg", 300, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Descrição", "Descr_dvg", 300, GetType(String))
 
                     listaColunas.Add(coluna)
 
