@@ -33,9 +33,9 @@ Namespace ConsultasGerais
             Dim itemSeparado() As String 'Item Selecionado separado para tratar Nota e Data individualmente
             For Each itemSel As ItemSelecionado In itemSelecionado
                 itemSeparado = itemSel.Valor.Split(",")
-                itemFormatado = itemFormatado & "'" & itemSeparado(0) & "/" 'Nota
-                itemFormatado = itemFormatado & "'" & itemSeparado(1) & "|" 'Série
-                itemFormatado = itemFormatado & "'" & itemSeparado(2) & "," 'Data
+                itemFormatado = itemFormatado & itemSeparado(0) & "/" 'Nota
+                itemFormatado = itemFormatado & itemSeparado(1) & "|" 'Série
+                itemFormatado = itemFormatado & itemSeparado(2) & "," 'Data
             Next
             Return "'" & itemFormatado.TrimEnd(",") & "'"
         End Function
