@@ -53,11 +53,11 @@ Public Class ConversaoDatas
             ' 1.99999999 gives "2:00", not "1:60".
             valor = FormatNumber(valor, 4)
 
-            int_Horas = CInt(Fix(valor))
+            int_Horas = CInt(Fix(Math.Round(valor * 60) / 60))
             str_Horas = int_Horas
             ' Fraction times 60, rounded and padded to two digits: 8.7 gives "8:42", 2.05 gives
             ' "2:03"; hours are not padded.
-            str_Minutos = Format(Math.Truncate(Math.Round((valor - int_Horas) * 60)), "00")
+            str_Minutos = Format(Math.Truncate(Math.Round(valor * 60) - int_Horas * 60), "00")
 
             ConverterDoubleParaTimeString = dblNegativo & str_Horas & ":" & str_Minutos
 
@@ -281,7 +281,7 @@ Public Class ConversaoDatas
         Dim wminutes As String
 
         Try
-            whore = Fix(horaNum)
+            whore = Fix(Math.Abs(horaNum))
 
             wminutes = Format(Math.Abs(CDbl(horaNum - CDbl(Fix(horaNum))) * CDbl(60)), "00")
 
@@ -292,7 +292,7 @@ Public Class ConversaoDatas
                 whore = CDbl(whore) + CDbl(1)
             End If
 
-            ConverterHorasDecimalParaString = whore & ":" & wminutes
+            ConverterHorasDecimalParaString = If(horaNum < 0, "-", "") & whore & ":" & wminutes
 
         Catch ex As Exception
             Throw ex
@@ -350,7 +350,7 @@ Public Class ConversaoDatas
             Else
                 ' From 60 minutes up, hours come from dividing by 60 and the remainder gives the
                 ' minutes: 120 gives "00200" with TipoConversao 0.
-                CVTemp = Format(Val(CStr(CDbl(Tempo) / 60)), If(TipoConversao = 0, "000", "00")) & Format(CInt(CStr(CDbl(Tempo) - (Val(CStr(CDbl(Tempo) / 60)) * 60))), "00")
+                CVTemp = Format(Fix(CDbl(Tempo) / 60), If(TipoConversao = 0, "000", "00")) & Format(CInt(CStr(CDbl(Tempo) - (Fix(CDbl(Tempo) / 60) * 60))), "00")
             End If
         End If
 
