@@ -44,13 +44,16 @@ Public Class CustomChromiumCodeReceiver
         ' Blocks the calling thread until the browser returns its result.
         Task.WaitAll(t)
 
-        ' Keeps the text between the first and second "=". A result ending "?code=4/ab" gives
-        ' "4/ab". A result with no "=" throws IndexOutOfRangeException.
-        _Code = t.Result().ToString.Split("=")(1) 'So Preciso do Code..
+        ' Reads the query after the first "?" (or the whole text when there is none) as
+        ' parameters; the code is then decoded. A result ending "?code=4%2Fab&scope=x" gives "4/ab".
+        Dim _resultado As String = t.Result().ToString
+        Dim _resposta = New AuthorizationCodeResponseUrl(_resultado.Substring(_resultado.IndexOf("?"c) + 1))
+        If _resposta.Code IsNot Nothing Then _resposta.Code = System.Uri.UnescapeDataString(_resposta.Code)
+        _Code = _resposta.Code 'So Preciso do Code..
 
 
-        ' Only Code is set here, so State and Error stay Nothing.
-        Return Task.Run(Function() New AuthorizationCodeResponseUrl() With {.Code = _Code})
+        ' Code, State and Error come from the returned query.
+        Return Task.Run(Function() _resposta)
 
     End Function
 End Class
