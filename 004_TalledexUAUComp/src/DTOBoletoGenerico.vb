@@ -362,6 +362,7 @@ Public Class DTOBoletoGenerico
     Public Sub AddConfigBanco(chave As String, valor As String)
         ' This writes to the dictionary currently held by ConfigBanco. If a client assigns a
         ' new dictionary to ConfigBanco, later calls add to that new dictionary.
+        If chave Is Nothing Then chave = String.Empty
         If Not (String.IsNullOrEmpty(chave) And String.IsNullOrEmpty(valor)) AndAlso Not _ConfigBanco.ContainsKey(chave) Then
             _ConfigBanco.Add(chave, valor)
         End If
