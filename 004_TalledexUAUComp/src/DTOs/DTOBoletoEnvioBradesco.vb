@@ -339,8 +339,8 @@ Namespace DTOs
         ''' Percentual a ser descontado até a data limite informada
         ''' </summary>
         <DataMember(Order:=37)>
-        <Required(AllowEmptyStrings:=False, ErrorMessage:="{0} deve conter valor.")>
-        <StringLength(4, ErrorMessage:="{0} tem tamanho máximo de {1} caracteres")>
+        <Required(AllowEmptyStrings:=True)>
+        <StringLength(8, ErrorMessage:="{0} tem tamanho máximo de {1} caracteres")>
         Public Property percentualDesconto3 As String Implements Interfaces.IDTOBoletoEnvioBradesco.percentualDesconto3
 
         ''' <summary>
@@ -665,16 +665,16 @@ Namespace DTOs
                 ' beforehand, so a formatted value with dots, slash or dash has a different length
                 ' and falls into the unchanged case.
                 If value.Length = 11 Then
-                    ' The first 8 characters go into nuCPFCNPJ, the same as in the 14-character
-                    ' case.
-                    nuCPFCNPJ = value.Substring(0, 8)
+                    ' The first 9 characters go into nuCPFCNPJ, the base part of an
+                    ' 11-character number.
+                    nuCPFCNPJ = value.Substring(0, 9)
                     ' An 11-character value has no branch part, so "0000" fills the 4-character
                     ' filialCPFCNPJ. That keeps it non-empty, which its
                     ' Required(AllowEmptyStrings:=False) rule needs.
                     filialCPFCNPJ = "0000"
-                    ' This takes the two characters at positions 8 and 9 (zero-based) into
+                    ' This takes the two characters at positions 9 and 10 (zero-based) into
                     ' ctrlCPFCNPJ.
-                    ctrlCPFCNPJ = value.Substring(8, 2)
+                    ctrlCPFCNPJ = value.Substring(9, 2)
                 Else
                     ' This is checked only when the length is not 11, so the two branches never
                     ' both apply.
