@@ -36,8 +36,8 @@ Public Class DataSetConverter
 
 
             For Each [property] As PropertyInfo In list(0).GetType().GetProperties()
-                ' Each column is typed by the property getter's return type.
-                dtReturn.Columns.Add([property].Name, [property].GetGetMethod().ReturnType)
+                ' Each column is typed by the property getter's return type, unwrapped when nullable.
+                dtReturn.Columns.Add([property].Name, If(Nullable.GetUnderlyingType([property].GetGetMethod().ReturnType), [property].GetGetMethod().ReturnType))
             Next
 
             For Each item As T In list
@@ -87,7 +87,7 @@ Public Class DataSetConverter
 
             For Each [property] As PropertyInfo In kvp.GetType().GetProperties()
 
-                dtReturn.Columns.Add([property].Name, [property].GetGetMethod().ReturnType)
+                dtReturn.Columns.Add([property].Name, If(Nullable.GetUnderlyingType([property].GetGetMethod().ReturnType), [property].GetGetMethod().ReturnType))
 
             Next
 
@@ -200,12 +200,12 @@ Public Class DataSetConverter
 
     ''' <summary>
     ''' Builds an empty table named after the type, with one column per public property typed as
-    ''' that property.
+    ''' that property (a nullable property as its underlying type).
     ''' </summary>
     Public Function CriarDataTableVazio(ByVal myType As Type) As DataTable
         Dim dataTable As New DataTable(myType.Name)
         For Each pro As System.Reflection.PropertyInfo In myType.GetProperties()
-            dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, pro.PropertyType))
+            dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, If(Nullable.GetUnderlyingType(pro.PropertyType), pro.PropertyType)))
         Next
         Return dataTable
     End Function
@@ -216,7 +216,7 @@ Public Class DataSetConverter
             ' Properties named in autoIncrementCols are left out, compared without regard to case.
             ' An empty list keeps every property.
             If autoIncrementCols.Count <= 0 OrElse Not (autoIncrementCols.Any(Function(col) col.ToUpper() = pro.Name.ToUpper())) Then
-                dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, pro.PropertyType))
+                dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, If(Nullable.GetUnderlyingType(pro.PropertyType), pro.PropertyType)))
             End If
         Next
         Return dataTable
