@@ -192,8 +192,7 @@ Public Class DtoAprovacao
         Try
             Dim aprovEmp As New AprovEmpresa()
             aprovEmp.Where.Empresa_ApEmp.Value = Empresa
-            aprovEmp.Where.NumEstruturaAprovacao_ApEmp.Value = VariantType.Null
-            aprovEmp.Where.NumEstruturaAprovacao_ApEmp.Operator = WhereParameter.Operand.not_Equal
+            aprovEmp.Where.NumEstruturaAprovacao_ApEmp.Operator = WhereParameter.Operand.IsNotNull
             aprovEmp.Query.Load("AND")
             Return aprovEmp
         Catch ex As Exception
@@ -1010,7 +1009,11 @@ Public Class DtoAprovacao
                     If infoAprovacaoDepartamento.CodDep_ApEmpDep <> "" Then
                         sql &= " And CodDep_ApEmpDep = '" & infoAprovacaoDepartamento.CodDep_ApEmpDep.Replace("'", "''") & "'"
                     End If
-                    If Not infoAprovacaoDepartamento.Sequencia_ApEmpDep = -1 Then
+                    If aproverEmpDest.RowCount > 0 Then
+                        sql &= " And Sequencia_ApEmpDep = " & aproverEmpDest.Sequencia_ApEmpDep
+                    Else
+                        ' No row was found, so there is no current sequence to move and no row is
+                        ' changed.
                         sql &= " And Sequencia_ApEmpDep = " & infoAprovacaoDepartamento.Sequencia_ApEmpDep
                     End If
 
