@@ -250,6 +250,10 @@ Public Class DtoDadosAprovacaoEmissaoPagamentos
             ' reflects only approvals that already existed.
             For index = 0 To InfoAprovacoes.GetUpperBound(0)
 
+                If numeroDeAprovacoesRealizadas >= numeroAprovacoesNecessarias Then
+                    Exit For
+                End If
+
                 AprovEmissaoInfo = New AprovEmissaoInfo()
                 With AprovEmissaoInfo
 
@@ -419,7 +423,7 @@ Public Class DtoDadosAprovacaoEmissaoPagamentos
                 .Query.AddWhereParemeter(param)
 
                 .Query.AddWhereParemeter(WhereParameter.Conj.And_, "COALESCE(NumEstruturaAprovacao_ApEmp,0)", SqlDbType.Int,
-                                         WhereParameter.Operand.NotEqual, 0)
+                                         WhereParameter.Operand.Equal, 0)
 
                 ' Every part except the last ends with "UNION". The final SELECT must not add
                 ' one, or the combined statement is invalid.
