@@ -65,7 +65,7 @@ Public Class DtoDadosAprovacaoFechamentoCompra
             ' the loop covers indexes 0 to 2. An empty array gives -1 and writes nothing.
             Dim TotLinhas As Integer = InfoAprovacoes.GetUpperBound(0)
 
-            While i <= TotLinhas
+            While i <= TotLinhas AndAlso qtdeEtapas < TotAprovDepto
 
                 InfoAprovacaoFechamento = New AprovacaoFechamentoCompraInfo
                 With InfoAprovacaoFechamento
@@ -101,9 +101,8 @@ Public Class DtoDadosAprovacaoFechamentoCompra
                 i = i + 1
             End While
 
-            ' Equality only: if the stages already recorded exceed TotAprovDepto before the loop,
-            ' qtdeEtapas never equals it and the flag stays False.
-            If (qtdeEtapas = TotAprovDepto) Then
+            ' Stages already recorded at or above TotAprovDepto before the loop also set the flag.
+            If (qtdeEtapas >= TotAprovDepto) Then
                 flagSimAprovada = True
             End If
 
@@ -529,13 +528,12 @@ Public Class DtoDadosAprovacaoFechamentoCompra
                 .Query.AddResultColumn("Num_apFC", "Num_Aprov")
                 .Query.AddResultColumn("1", "Status_Conf")
 
-                ' Inner joins mean a row whose department or role code has no match in
-                ' Departamentos or Cargos is not returned. Counts built from this result can
-                ' therefore be lower than ConsultarTotalAprovacoesFechamentoCompra.
-                .Joins.Add("Departamentos", JoinParameter.enumJoinType.innerJoin)
+                ' Left joins keep a row whose department or role code has no match in
+                ' Departamentos or Cargos; its description columns come back empty.
+                .Joins.Add("Departamentos", JoinParameter.enumJoinType.leftJoin)
                 .Joins("Departamentos").CodDep_apFC.JoinColumn = "Cod_cad"
 
-                .Joins.Add("Cargos", JoinParameter.enumJoinType.innerJoin)
+                .Joins.Add("Cargos", JoinParameter.enumJoinType.leftJoin)
                 .Joins("Cargos").CodCargo_apFC.JoinColumn = "Cod_cad"
 
                 .Where.Empresa_apFC.Value = empresa
