@@ -642,6 +642,7 @@ Imports UAUADODB
 		Try
 			Dim ret As New ResultadoExecucao
 			Dim ger As New GerAprovacao
+			Dim questionarUsuario As Boolean = False
 
 			' dadosAprovacao must be a DtoDadosAprovacaoPedidoCompra; CType throws
 			' InvalidCastException for any other DtoAprovacao.
@@ -649,9 +650,11 @@ Imports UAUADODB
 												  CType(dadosAprovacao, DtoDadosAprovacaoPedidoCompra).NumeroDoPedido,
 												  CType(dadosAprovacao, DtoDadosAprovacaoPedidoCompra).ItemDoPedido,
 												  CType(dadosAprovacao, DtoDadosAprovacaoPedidoCompra).UsuarioLogado,
-												  CType(dadosAprovacao, DtoDadosAprovacaoPedidoCompra).QuantidadeAprovacao, flagPedidoConfirmado)
+												  CType(dadosAprovacao, DtoDadosAprovacaoPedidoCompra).QuantidadeAprovacao, flagPedidoConfirmado, questionarUsuario)
 
-			If flagPedidoConfirmado <> EnumFlagPedido.Confirmado Then
+			' The lead-time question is not asked here: the order type is changed when the item is
+			' confirmed (GravarConfirmacaoItemPedidoMaterial), so the approval goes on.
+			If (ret.Sucesso Or questionarUsuario) And flagPedidoConfirmado <> EnumFlagPedido.Confirmado Then
 				ret = ger.ValidarEstruturaDeAprovacao(dadosAprovacao, EnTipoConsultaAprovacao.Pendentes)
 
 				' An out-of-sequence approval that carries a justification key passes even when
@@ -862,6 +865,10 @@ Imports UAUADODB
 
             'Valida a aprovação antes de liberar o pedido da aprovacao
             ret = ValidarAprovacaoPedidoMaterialMob(dadosAprovacao, flagPedidoConfirmado)
+
+            If Not ret.Sucesso And flagPedidoConfirmado <> EnumFlagPedido.Confirmado Then
+                Return ret
+            End If
 
             'Inicia a transação para que as informação possam ser desfeitas fora da execução da rotina
             trans.BeginTransaction()
