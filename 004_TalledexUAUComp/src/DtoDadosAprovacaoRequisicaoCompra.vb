@@ -1445,15 +1445,15 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
         Dim controlaPorDepto As Boolean
 
         Try
-            ' Counts department-based structures (AprovEmpDepartamento) and value-range structures
-            ' (FaixaAprovacao) of type 7 for the company. The two counts are combined with UNION.
-            strBuf.Append("Select COUNT(1) As QtdeRegistros")
+            ' Returns a row for department-based structures (AprovEmpDepartamento) and value-range
+            ' structures (FaixaAprovacao) of type 7 for the company. The two results are combined with UNION.
+            strBuf.Append("Select 1 As QtdeRegistros")
             strBuf.Append(" FROM AprovEmpresa AE1")
             strBuf.Append(" INNER JOIN AprovEmpDepartamento AED1")
             strBuf.Append(" ON  AED1.Num_ApEmpDep = AE1.Num_ApEmp ")
             strBuf.Append(String.Format(" WHERE AE1.Empresa_ApEmp =  {0} And AE1.Tipo_ApEmp = 7 ", Empresa))
             strBuf.Append(" UNION ")
-            strBuf.Append(" Select COUNT(1) As QtdeRegistros")
+            strBuf.Append(" Select 1 As QtdeRegistros")
             strBuf.Append(" FROM AprovEmpresa ")
             strBuf.Append(" INNER JOIN FaixaAprovacao On FaixaAprovacao.NumEstAp_faixaAp = AprovEmpresa.NumEstruturaAprovacao_ApEmp ")
             strBuf.Append(String.Format(" WHERE AprovEmpresa.Empresa_ApEmp = {0} And AprovEmpresa.Tipo_ApEmp = 7", Empresa))
@@ -1531,9 +1531,9 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' <summary>
     ''' Consistency check after approving or disapproving: a confirmed item must have exactly the
     ''' required number of approvals, and an unconfirmed one must not. Here the range count is used
-    ''' only when both the range and the company/obra counts are positive; otherwise the
+    ''' when positive; otherwise the
     ''' company/obra count applies, with a minimum of 1. Example: range 3 and company 2 give 3;
-    ''' range 3 and company 0 give 1; both 0 give 1.
+    ''' range 3 and company 0 give 3; both 0 give 1.
     ''' </summary>
     Public Function VerificaStatusConfirmacaoItemRequisicao(empresa As Integer, obra As String, codigoInsumo As String, pedido As Integer, valorItem As Double, itemPed As Integer, percExtrapolado As Double, valorExtrapolado As Double) As ResultadoExecucao
         Try
@@ -1551,7 +1551,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             contaAprovConfirmadas = geraAprova.ConsultarNumeroDeAprovacaoPorFaixaRequisicao(empresa, obra, valorItem, percExtrapolado, valorExtrapolado, pedido)
             contaAprovacoes = CType(geraAprova.ConsultarNumeroDeAprovacaoReqCompraCadEmpresaObra(empresa, obra, (percExtrapolado > 0), pedido), Integer)
 
-            If (contaAprovConfirmadas > 0 And contaAprovacoes > 0) Then
+            If (contaAprovConfirmadas > 0) Then
                 contaAprovacoes = contaAprovConfirmadas
             End If
 
@@ -1608,7 +1608,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             contaAprovConfirmadas = geraAprova.ConsultarNumeroDeAprovacaoPorFaixaRequisicao(empresa, obra, valorItem, PercExtrapolado, ValorExtrapolado, pedido)
             contaAprovacoes = CType(geraAprova.ConsultarNumeroDeAprovacaoReqCompraCadEmpresaObra(empresa, obra, False, pedido), Integer)
 
-            If (contaAprovConfirmadas > 0 And contaAprovacoes > 0) Then
+            If (contaAprovConfirmadas > 0) Then
                 contaAprovacoes = contaAprovConfirmadas
             End If
 
