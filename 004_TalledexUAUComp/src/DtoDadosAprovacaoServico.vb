@@ -534,6 +534,7 @@ Public Class DtoDadosAprovacaoServico
 
             ' This runs even when no approval was inserted. A failure rolls back the inserts and
             ' the confirmation change.
+            Dim resultadoValidacao As ResultadoExecucao = resultado
             resultado = serv.ValidarItemPedidoConfirmadoSemAprov(empresa, obra, numPedido, servico, GerItensPedidos.EnumTipoItemPedido.Servico)
             If Not resultado.Sucesso Then
                 txn.RollbackTransaction()
@@ -541,6 +542,11 @@ Public Class DtoDadosAprovacaoServico
             End If
 
             txn.CommitTransaction()
+            ' A failure with the flag set (already confirmed or approved) went through the
+            ' confirmation check above, so only the other failures are returned.
+            If Not resultadoValidacao.Sucesso And flagPedidoConfirmado <> 1 Then
+                Return resultadoValidacao
+            End If
             Return resultado
         Catch ex As Exception
             txn.RollbackTransaction()
@@ -567,7 +573,7 @@ Public Class DtoDadosAprovacaoServico
             cntAprovOrc = Format(itemAprov.QtdeCot_ServTemp * itemAprov.PrecoOrc_ServTemp, "###,###,###,###,##0.00")
 
             'Criar contador Valor = 0.01 para Itens com preço 0,00, desta forma achamos a faixa.
-            If cntAprovOrc = 0.0 Then cntAprovOrc = "0,01"
+            If cntAprovOrc = 0.0 Then cntAprovOrc = 0.01
 
             ' The required count comes from the value range. With no matching range it falls back
             ' to the company and work count and never drops below 1. Example: no range and a work
