@@ -337,7 +337,7 @@ Public Class DtoDadosAprovacaoSimulacao
                     .Value = 3
                 End With
                 .Query.AddWhereParemeter(_wPar)
-                .Query.AddWhereParemeter(WhereParameter.Conj.[AND], "COALESCE(NumEstruturaAprovacao_ApEmp,0)", SqlDbType.Int, WhereParameter.Operand.NotIn, 0)
+                .Query.AddWhereParemeter(WhereParameter.Conj.[AND], "COALESCE(NumEstruturaAprovacao_ApEmp,0)", SqlDbType.Int, WhereParameter.Operand.Equal, 0)
             End With
             _sb.AppendLine(_retorno.Query.GenerateSQL("AND") + vbCrLf + " UNION " + vbCrLf)
             _retorno = New Usuarios
@@ -563,6 +563,7 @@ Public Class DtoDadosAprovacaoSimulacao
             strSQL.AppendLine("        AND ItensSimulados.NumSimu_Sim  = " & Simulacao)
 
             strSQL.AppendLine(" GROUP BY ItensSimulados.CodForn_Sim, ItensSimulados.CodIns_Sim")
+            strSQL.AppendLine(" ORDER BY ItensSimulados.CodForn_Sim, ItensSimulados.CodIns_Sim")
             Transporte = entidadeNegocio.LoadSqlRecordset(strSQL.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
 
             While Not Transporte.EOF
@@ -585,7 +586,7 @@ Public Class DtoDadosAprovacaoSimulacao
         Try
             resultado.Sucesso = True
             validacao = gerPermissao.UsuarioPossuiPermissao(LoginUsuario, ProgramaPermissao, Permissao)
-            If validacao.TemPermissao = False Then resultado.AddMensagem(validacao.MensValidacao)
+            If validacao.TemPermissao = False Then resultado.AddMensagem(validacao.MensValidacao) : resultado.Sucesso = False
             Return resultado
         Catch ex As Exception
             Throw
