@@ -109,9 +109,7 @@ Public Class EmailSmtpServidor
             Me.SmtpUsuario = rs!UsuarioSMTP_EmailCorp.Value & ""
             Me.SmtpRemetente = rs!EmailRemetente_EmailCorp.Value & ""
             Me.NomeRemetente = rs!NomeRemetente_EmailCorp.Value & ""
-            ' CStr on a Null field throws, so this returns False. Properties assigned above keep
-            ' their new values.
-            Me.TipoEnvio = CStr(rs!TipoEnvio_EmailCorp.Value)
+            Me.TipoEnvio = rs!TipoEnvio_EmailCorp.Value & ""
 
         Catch ex As Exception
             Return False
@@ -282,7 +280,7 @@ Public Class EmailSmtpServidor
             ' and stops the remaining recipients.
             Dim Enviando = Task.Run(Async Function()
 
-                                        token = Await objEnvioEmail.EnviarEmailOAuth(tipoEnvioOauth, New GerInfoUAU, SmtpUsuario, SmtpSenha, item.Address, SmtpRemetente, emailMensagem.Subject, emailMensagem.HtmlBody.ToString, "", cc, cco, False, tipoContaDescricao, emailMensagem.Body, False)
+                                        token = Await objEnvioEmail.EnviarEmailOAuth(tipoEnvioOauth, New GerInfoUAU, SmtpUsuario, SmtpSenha, item.Address, SmtpRemetente, emailMensagem.Subject, If(emailMensagem.HtmlBody, "").ToString, "", cc, cco, False, tipoContaDescricao, emailMensagem.Body, False)
 
 
                                     End Function)
