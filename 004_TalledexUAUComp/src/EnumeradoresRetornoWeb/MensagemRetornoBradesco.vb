@@ -90,6 +90,7 @@ Public Class MensagemRetornoBradesco
     Public Const OPT_CGCCPFINVALIDO As Integer = 40
     Public Const OPT_PROTESTODECURSOINCOMPATIVEL As Integer = 41
     Public Const OPT_DADOSBANCARIOSINVALIDOS As Integer = 42
+    Public Const OPT_ESPECIEDOCUMENTOINVALIDA As Integer = 43
     ''' <summary>
     ''' The text offers exactly two choices, 1 or 2.
     ''' </summary>
@@ -442,7 +443,13 @@ Public Class MensagemRetornoBradesco
 
     Public Shared ReadOnly Property DadosBancariosInvalidos As MensagemRetornoBradesco
         Get
-            Return New MensagemRetornoBradesco(OPT_DADOSBANCARIOSINVALIDOS, "Banco/Agência Depositária Inválido 43 Espécie de Documento inválido")
+            Return New MensagemRetornoBradesco(OPT_DADOSBANCARIOSINVALIDOS, "Banco/Agência Depositária Inválido")
+        End Get
+    End Property
+
+    Public Shared ReadOnly Property EspecieDocumentoInvalida As MensagemRetornoBradesco
+        Get
+            Return New MensagemRetornoBradesco(OPT_ESPECIEDOCUMENTOINVALIDA, "Espécie de Documento inválido")
         End Get
     End Property
 
