@@ -171,9 +171,19 @@ Public MustInherit Class EnumeradorSeguroAbstrato(Of T As {IEnumeradorSeguro})
     End Function
 
     Protected Shared Function ObtenhaItem(ByVal tipoEnumerador As Type, ByVal valor As String) As T
-        ' Description match wins; the Id search runs only when no description equals valor
-        ' exactly, case included.
-        Return CType(If(CObj(ObtenhaItem(tipoEnumerador, valor, "Descricao")), ObtenhaItem(tipoEnumerador, valor, "Id")), T)
+        ' Description match wins; the search by identifier text runs only when no description
+        ' equals valor exactly, case included.
+        Return CType(If(CObj(ObtenhaItem(tipoEnumerador, valor, "Descricao")), ObtenhaItemPeloTextoDoIdentificador(tipoEnumerador, valor)), T)
+    End Function
+
+    Private Shared Function ObtenhaItemPeloTextoDoIdentificador(ByVal tipoEnumerador As Type, ByVal valor As String) As T
+        For Each item As T In ObtenhaTodos(tipoEnumerador)
+            If (item.Identificador IsNot Nothing AndAlso String.Equals(item.Identificador.ToString(), valor)) Then
+                Return item
+            End If
+        Next
+
+        Return Nothing
     End Function
 
     ''' <summary>
