@@ -47,7 +47,7 @@ Public Class EnvioSMS_CiberCloud
 
             ' client_key carries UsuarioSMS; SenhaSMS is not sent. numeros holds either one
             ' number or a comma-separated list.
-            Dim parametros As String = "client_key=" & ConfiguracaoSMSCyberCloud.UsuarioSMS & "&mensagem=" & info.Mensagem_psms & "&numeros=" & info.NumCelular_psms
+            Dim parametros As String = "client_key=" & System.Uri.EscapeDataString(ConfiguracaoSMSCyberCloud.UsuarioSMS) & "&mensagem=" & System.Uri.EscapeDataString(info.Mensagem_psms) & "&numeros=" & System.Uri.EscapeDataString(info.NumCelular_psms)
 
             Dim main As New Comp.WebGetRequest(urlBase & parametros, Nothing, cookieContainer)
 
@@ -144,11 +144,17 @@ Public Class EnvioSMS_CiberCloud
                     End If
                 Next
 
-                ' Sends the last partial group. A failure here is not caught locally and ends
-                ' the whole call with an exception instead of returning the list.
+                ' Sends the last partial group. Like the full groups, a failure here is
+                ' recorded as an Erro entry, so the results of earlier groups are still returned.
                 If contador > 0 Then
                     info.NumCelular_psms = info.NumCelular_psms.Substring(0, info.NumCelular_psms.Length - 1)
-                    msgRetorno = Enviar(info)
+                    Try
+                        msgRetorno = Enviar(info)
+                    Catch ex As Exception
+                        msgRetorno = New Mensagem
+                        msgRetorno.Descricao = ex.Message.ToString
+                        msgRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
+                    End Try
                     msgRetornoList.Add(msgRetorno)
                 End If
 
@@ -206,7 +212,7 @@ Public Class EnvioSMS_CiberCloud
         Dim msgRetorno As New Mensagem
 
         Try
-            Dim msgCyberCloud As String = strMensagemBase(12).Replace("mensagem:", "").Trim
+            Dim msgCyberCloud As String = strMensagemBase(2).Replace("mensagem:", "").Trim
 
             If strMensagemBase(0).Split(":"c)(1).ToUpper.Replace(" ", "") = "OK" Then
                 msgRetorno.TipoMsg = Enumeradores.TipoMensagem.Ok
