@@ -104,15 +104,20 @@ Public Class EnvioSMS_Sinch
                 Next
 
                 ' Sends the leftover numbers after the last full batch. With 2500 numbers,
-                ' batches of 1000 and 1000 go out inside the loop and 500 go out here. This
-                ' send has no Try of its own, so a failure here reaches the outer Catch and
-                ' the whole call throws. Results already collected are lost.
+                ' batches of 1000 and 1000 go out inside the loop and 500 go out here. Like
+                ' the sends in the loop, a failure here is recorded as an error result.
                 If contador > 0 Then
                     Dim num = listaNumeros.ToArray
                     'AQUI ENVIAR
-                    Dim env = New EnviarSMSBase
-                    Dim infoEnv = env.EnviarSMS(infoUauSMS.Mensagem_psms, num, Me.ConfiguracaoSMSSinch)
-                    mensagemRetorno = DirectCast(Me, IEnvioSMS).TratarMensagemRetorno(Convert.ToInt32(infoEnv.StatusCode))
+                    Try
+                        Dim env = New EnviarSMSBase
+                        Dim infoEnv = env.EnviarSMS(infoUauSMS.Mensagem_psms, num, Me.ConfiguracaoSMSSinch)
+                        mensagemRetorno = DirectCast(Me, IEnvioSMS).TratarMensagemRetorno(Convert.ToInt32(infoEnv.StatusCode))
+                    Catch ex As Exception
+                        mensagemRetorno = New Mensagem
+                        mensagemRetorno.Descricao = ex.Message.ToString
+                        mensagemRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
+                    End Try
                     ' FIM ENVIAR
                     ' Adiciona o resultado na lista do retorno
                     listaDeMensagensRetorno.Add(mensagemRetorno)
