@@ -134,15 +134,22 @@ Public Class EnvioSMS_SinchBrasil
 
                 Next
 
-                ' This send has no inner Try. If it throws, the outer Catch rethrows and the
-                ' results of earlier batches are not returned.
+                ' A failed final send is recorded as an Erro entry, like the full batches, so the
+                ' results of earlier batches are still returned.
                 If qtdNumeros > 0 Then
 
                     Dim listaCell = listaCelular.ToArray()
 
-                    Dim ObjjsonSinchBrasil = New EnviarSMSBase
-                    Dim objRetorno = ObjjsonSinchBrasil.EnviarSMS(infoUauSMS.Mensagem_psms, listaCell, ConfiguracaoSMSSinchBrasil)
-                    msg = TratarMensagemRetorno(Convert.ToInt32(objRetorno.StatusCode))
+                    Try
+                        Dim ObjjsonSinchBrasil = New EnviarSMSBase
+                        Dim objRetorno = ObjjsonSinchBrasil.EnviarSMS(infoUauSMS.Mensagem_psms, listaCell, ConfiguracaoSMSSinchBrasil)
+                        msg = TratarMensagemRetorno(Convert.ToInt32(objRetorno.StatusCode))
+
+                    Catch ex As Exception
+                        msg = New Mensagem
+                        msg.Descricao = ex.Message.ToString()
+                        msg.TipoMsg = Enumeradores.TipoMensagem.Erro
+                    End Try
                     listaMsg.Add(msg)
                 End If
             Else
