@@ -36,7 +36,7 @@ Public Class EnvioSMS_Zenvia
             metodoWebPost.AdicionarParametroParaRequisicao("code", ConfiguracaoSMSZenvia.SenhaSMS)
             metodoWebPost.AdicionarParametroParaRequisicao("dispatch", "send")
             metodoWebPost.AdicionarParametroParaRequisicao("to", infoUauSMS.NumCelular_psms)
-            metodoWebPost.AdicionarParametroParaRequisicao("msg", infoUauSMS.Mensagem_psms)
+            metodoWebPost.AdicionarParametroParaRequisicao("msg", System.Web.HttpUtility.UrlEncode(infoUauSMS.Mensagem_psms))
 
             Dim RetornoRequisicao As String = metodoWebPost.ObterRespostaRequisicao("utf-8", True)
 
@@ -73,7 +73,7 @@ Public Class EnvioSMS_Zenvia
                 ' Each line is "55" + digits + ";" + message, e.g. "5511987654321;Olá".
                 sb.AppendLine(String.Format("{0}{1};{2}", "55", celular, dadosSMS.Tables(0).Rows(i).Item("mensagem").ToString))
 
-                If i = quantidadeLote Then
+                If (i + 1) Mod quantidadeLote = 0 Then
                     msgRetorno = EnviarMultiplosSMS(sb.ToString, proxy)
                     msgRetornoList.Add(msgRetorno)
                     sb.Clear()
@@ -102,8 +102,9 @@ Public Class EnvioSMS_Zenvia
             metodoWebPost.AdicionarParametroParaRequisicao("code", ConfiguracaoSMSZenvia.SenhaSMS)
             metodoWebPost.AdicionarParametroParaRequisicao("dispatch", "sendMultiple")
             metodoWebPost.AdicionarParametroParaRequisicao("type", "A")
-            ' The list is the newline-separated text built by the caller.
-            metodoWebPost.AdicionarParametroParaRequisicao("list", mensagens.ToString)
+            ' The list is the newline-separated text built by the caller, form-encoded so an "&" in
+            ' a message does not end the field.
+            metodoWebPost.AdicionarParametroParaRequisicao("list", System.Web.HttpUtility.UrlEncode(mensagens.ToString))
 
             Dim RetornoRequisicao As String = metodoWebPost.ObterRespostaRequisicao("utf-8", True)
             Dim msgRetorno As New Mensagem
@@ -115,7 +116,7 @@ Public Class EnvioSMS_Zenvia
     End Function
 
     ''' <summary>
-    ''' Only the first three characters decide the result, and the full reply text goes into
+    ''' The leading reply code decides the result, and the full reply text goes into
     ''' Descricao either way. A reply shorter than three characters throws here.
     ''' </summary>
     Private Function TratarMensagemRetorno(ByVal mensagem As String) As Mensagem Implements IEnvioSMS.TratarMensagemRetorno
@@ -137,7 +138,8 @@ Public Class EnvioSMS_Zenvia
 
             Dim codigoRetorno As String = mensagem.Substring(0, 3)
 
-            If codigoRetorno = "000" OrElse codigoRetorno = "200" Then
+            ' "00000" or a bare three-digit "000" is success; "00001" to "00099" are errors.
+            If mensagem.StartsWith("00000", StringComparison.Ordinal) OrElse (codigoRetorno = "000" AndAlso (mensagem.Length = 3 OrElse Not Char.IsDigit(mensagem(3)))) OrElse codigoRetorno = "200" Then
                 msgRetorno.TipoMsg = Enumeradores.TipoMensagem.Ok
                 msgRetorno.Descricao = String.Format("SMS enviado com sucesso! {0}{1}", vbCrLf, mensagem)
             Else
