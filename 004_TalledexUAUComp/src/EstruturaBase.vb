@@ -1,4 +1,6 @@
 Imports System.Reflection
+Imports System.Globalization
+Imports System.Linq
 ''' <summary>
 ''' Builds one fixed-width line per record, with no delimiter, from every property of type
 ''' LayoutRegistro found by reflection.
@@ -25,8 +27,8 @@ Public MustInherit Class EstruturaBase
 
             Dim arrayLayoutReg As List(Of PropertyInfo) = New List(Of PropertyInfo)
 
-            ' Fields are joined in the order GetProperties returns, which .NET does not promise to
-            ' be declaration order. Sequencia does not sort them.
+            ' GetProperties does not promise declaration order, so the fields are sorted by
+            ' Sequencia before they are joined.
             Dim arrayListLayoutReg As PropertyInfo() = registros.GetType().GetProperties()
             Dim arrayList As New ArrayList
             Dim linhaArquivo As String = ""
@@ -41,25 +43,29 @@ Public MustInherit Class EstruturaBase
                 End Try
             Next
 
+            ' A LayoutRegistro property left Nothing is no field of the line and is skipped.
+            Dim registro As IRegistroBase = registros
+            arrayLayoutReg = arrayLayoutReg.Where(Function(p) p.GetValue(registro, Nothing) IsNot Nothing).OrderBy(Function(p) CType(p.GetValue(registro, Nothing), LayoutRegistro).Sequencia).ToList()
+
             Dim itemlayout As String = ""
             ' Pegando cada layout de cada campo
             For Each itemLayoutRegistroInfo As PropertyInfo In arrayLayoutReg
                 Try
-                    ' A field that fails to read or format is left out, which makes the line
-                    ' shorter instead of raising an error.
-                    itemlayout = Me.formataCampo(itemLayoutRegistroInfo.GetValue(registros, Nothing))
-                    arrayList.Add(itemlayout)
+                    ' A field that fails to read or format raises the error to the caller.
+                    Dim campo As LayoutRegistro = CType(itemLayoutRegistroInfo.GetValue(registros, Nothing), LayoutRegistro)
+                    itemlayout = Me.formataCampo(campo)
+                    ' Drops the Sequencia prefix. For example, Sequencia 7, value "AB"
+                    ' and Tamanho 4 give "07AB  ", and "AB  " is added.
+                    arrayList.Add(itemlayout.Substring(campo.Sequencia.ToString.PadLeft(2, "0"c).Length))
                 Catch ex As Exception
-
+                    Throw
                 End Try
             Next
 
             linhaArquivo = ""
             ' Gerando a linha sem delimitador de acordo com os campos
             For Each item As String In arrayList
-                ' Drops the two-character Sequencia prefix. For example, Sequencia 7, value "AB"
-                ' and Tamanho 4 give "07AB  ", and "AB  " is added.
-                linhaArquivo &= item.Substring(2, item.Length - 2)
+                linhaArquivo &= item
             Next
 
             linhaArquivo = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(linhaArquivo, 0)
@@ -141,8 +147,11 @@ Public MustInherit Class EstruturaBase
 
         Try
 
-            ' PadLeft never shortens, so extra digits widen the line. A negative value keeps its
-            ' sign after the zeros: -5 in size 5 gives "000-5".
+            ' A negative value, or one with more digits than tamanho, does not fit the field
+            ' and raises an error.
+            If valor < 0 OrElse valor.ToString.Length > tamanho Then
+                Throw New ArgumentOutOfRangeException("valor")
+            End If
             Return (valor.ToString.PadLeft(tamanho, "0"c))
 
         Catch ex As Exception
@@ -191,12 +200,16 @@ Public MustInherit Class EstruturaBase
 
         Dim strCasasDecimais As String = ""
         strCasasDecimais = strCasasDecimais.PadLeft(quantidadeCasasDecimais, "0"c)
-        ' The result follows the current culture's decimal sign. Under pt-BR, 1234.5 with 2
-        ' decimals and size 10 gives "0000123450", or "0001234.50" with ".". Under a "." culture
-        ' the dot is always removed. Overlong results keep only their leftmost characters.
+        ' The result does not depend on the current culture. 1234.5 with 2
+        ' decimals and size 10 gives "0000123450", or "0001234.50" with ".". A result
+        ' longer than tamanho raises an error.
         Try
             ' Tirando a virgula e o ponto
-            Return Replace(Format(valor, "##0." & strCasasDecimais), ".", "").Replace(",", separadorDecimal).ToString.PadLeft(tamanho, "0"c).Substring(0, tamanho)
+            Dim numero As String = valor.ToString("##0." & strCasasDecimais, CultureInfo.InvariantCulture).Replace(".", separadorDecimal)
+            If numero.Length > tamanho Then
+                Throw New ArgumentOutOfRangeException("valor")
+            End If
+            Return numero.PadLeft(tamanho, "0"c).Substring(0, tamanho)
 
         Catch ex As Exception
 
