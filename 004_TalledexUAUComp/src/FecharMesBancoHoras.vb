@@ -54,17 +54,22 @@ Public Class FecharMesBancoHoras
             ' the listed months; for example, "1,6,12" yields three rows.
             If mesesFechamento <> "" Then
 
-                'EXCLUIR OS MESES DE FECHAMENTO ANTES DE ATUALIZAR (para regravar)
-                ExcluirBancoHoraFechamento(codBancoHoras)
                 Dim vetor() As String
                 Dim contador As Integer
                 vetor = Split(mesesFechamento, ",")
                 ' Each item goes through CInt and then CByte, so non-numeric text throws and
                 ' values above 255 overflow. Duplicates and values outside 1 to 12 are inserted as
                 ' given.
+                Dim meses As New List(Of Byte)
                 For contador = 0 To UBound(vetor)
+                    meses.Add(CByte(CInt(vetor(contador))))
+                Next
+
+                'EXCLUIR OS MESES DE FECHAMENTO ANTES DE ATUALIZAR (para regravar)
+                ExcluirBancoHoraFechamento(codBancoHoras)
+                For Each mes As Byte In meses
                     TabelaMesesFechamento.Insert(New Repositorio.BancoHoraFechamentoInfo With {.Numbh_bchf = codBancoHoras, _
-                                                                                               .MesFechamento_bchf = CByte(CInt(vetor(contador)))})
+                                                                                               .MesFechamento_bchf = mes})
                 Next
 
                 resultadoExecucao.Sucesso = True
