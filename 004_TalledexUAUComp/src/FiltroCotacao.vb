@@ -19,6 +19,7 @@ Public Class FiltroCotacao
     Private _MaxNumberThreads As Integer
     Private _SkipIndex As Integer
     Private _TotalValidados As Integer
+    Private _ErroThread As Exception
 
     Private _departamento As String
     Private _cargo As String
@@ -60,6 +61,9 @@ Public Class FiltroCotacao
             While _TotalValidados < total
                 CarregaThreadsPool()
                 ExecutaThreads()
+                If _ErroThread IsNot Nothing Then
+                    Throw _ErroThread
+                End If
 
                 If CotacoesValidas.Count >= _MaxCotacoes Then
                     Exit While
@@ -119,8 +123,9 @@ Public Class FiltroCotacao
                 End SyncLock
             End If
         Catch ex As Exception
-            ' This runs on the worker thread. The Catch in FiltraCotacao does not receive it.
-            Throw
+            ' This runs on the worker thread. The first error is kept and raised again by
+            ' FiltraCotacao once the batch has ended.
+            Interlocked.CompareExchange(_ErroThread, ex, Nothing)
         End Try
     End Sub
 
