@@ -17,6 +17,7 @@ Public Class FiltroItensPedidos
     Private _MaxNumberThreads As Integer
     Private _SkipIndex As Integer
     Private _TotalValidados As Integer
+    Private _ErroThread As Exception
 
     Public Sub New(ByVal itensPedidos As List(Of ItensPedidosDTO), ByVal MaximoItensPedidos As Integer)
         _ItensPedidos = itensPedidos
@@ -78,6 +79,9 @@ Public Class FiltroItensPedidos
             Do
             Loop While t.IsAlive
         Next
+        If _ErroThread IsNot Nothing Then
+            Throw _ErroThread
+        End If
     End Sub
 
     Private Function InstantiateThread(ByVal oItensPedidos As ItensPedidosDTO) As Thread
@@ -99,8 +103,8 @@ Public Class FiltroItensPedidos
                 End SyncLock
             End If
         Catch ex As Exception
-            ' Rethrown on the worker thread, not inside FiltraItensPedidos.
-            Throw
+            ' Kept here and rethrown by ExecutaThreads on the calling thread.
+            Interlocked.CompareExchange(_ErroThread, ex, Nothing)
         End Try
     End Sub
 
