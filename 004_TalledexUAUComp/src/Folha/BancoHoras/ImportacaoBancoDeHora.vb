@@ -58,9 +58,10 @@ Public Class ImportacaoBancoDeHora
 
         Try
             resultadoImportacao.Sucesso = True
-            If Me.CountListaBancoHoras > 0 Then
+            If Me.CountListaBancoHoras = 0 Then
                 resultadoImportacao.Sucesso = False
                 resultadoImportacao.Mensagem = "Não existe banco de horas para importar."
+                Return resultadoImportacao
             End If
 
             ' The whole batch goes to the writer in one call, and the list is left intact
