@@ -120,7 +120,7 @@ Public Class QualificacaoCadastral
                 ' with the return errors that are appended below.
                 SetValues()
                 Dim MSG As Object = String.Format("Qualificação pendente não encontrada para funcionário: Nome: {0} - CPF: {1} ", _NomeFuncionario, _CPF)
-                If Not retornoArquivo.Sucesso Then
+                If Not IsNothing(retornoArquivo) AndAlso Not retornoArquivo.Sucesso Then
                     MSG = MSG & vbCrLf & "Outros erros encontrados: " & vbCrLf & _MensagemErro
                 End If
                 _MensagemErro = CStr(MSG)
@@ -168,6 +168,11 @@ Public Class QualificacaoCadastral
         Return Linha
     End Function
     Private Sub SetValues()
+        If IsNothing(retornoArquivo) Then
+            _RegistroValido = True
+            Exit Sub
+        End If
+
         retornoArquivo.ProcessaMensagemRetorno()
 
         If Not retornoArquivo.Sucesso Then
