@@ -188,6 +188,7 @@ Public Class FormatarUtil
             ' Each entry is "root" or "root|endTag". The working copy is passed ByRef and each
             ' extracted block is removed from it, so the order of entries matters.
             For Each raiz As String In elementosQuebra
+                atributo = ""
                 If raiz.Contains("|") Then
                     atributo = raiz.Substring(raiz.IndexOf("|") + 1)
                     raiz = raiz.Substring(0, raiz.IndexOf("|"))
@@ -227,7 +228,7 @@ Public Class FormatarUtil
             numCaracteresOptionaEncontrados = _Xml.IndexOf(tagFim)
             numCaracteresTagFim = tagFim.Length + 1
             numCaracteresObrigatoriosEncontrados = tagInicio.Length + 1
-            CaracteresRetorno = numCaracteresOptionaEncontrados - numCaracteresObrigatoriosEncontrados
+            CaracteresRetorno = numCaracteresOptionaEncontrados - letraInicial - numCaracteresObrigatoriosEncontrados
 
             ' Example: XML "<a>1</a><b/>" with tagInicio "a" finds "</a" at 4, so the length is 4
             ' + 3 + 1 = 8, giving "<a>1</a>".
@@ -349,14 +350,14 @@ Public Class FormatarUtil
 
     '''<summary>
     '''Mascara o CNPJ ao padrão do eSocial
-    '''00.000.00000/00
+    '''00.000.000/0000-00
     '''</summary>
     '''<param name="NumeroInscricao"> Número de inscrição que deve ser formatado</param>
     '''<returns>String conteúdo formatado, caso o número de inscrição seja inválido o método retorna o próprio input</returns>
     Public Function FormatarNumeroInscCNPJeSocial(ByVal NumeroInscricao As String) As String
         Dim num As ULong
         If ULong.TryParse(NumeroInscricao, num) Then
-            Return num.ToString("00\.000\.00000/00")
+            Return num.ToString("00\.000\.000/0000\-00")
         End If
         Return NumeroInscricao
     End Function
