@@ -676,8 +676,8 @@ Imports System.Text
     ''' Verifica se o acompanhamento está bloqueando
     ''' </summary>
     Public Function ValidaStatusMedicao(empresa As Short, obra As String, contrato As Integer, medicao As Integer) As Double
+        Dim rep As New ProdutoContrato
         Try
-            Dim rep As New ProdutoContrato
             Dim rs As New Recordset
             Dim sql As New StringBuilder
 
@@ -711,6 +711,8 @@ Imports System.Text
             End If
         Catch
             Throw
+        Finally
+            rep.Dispose()
         End Try
 
     End Function
@@ -864,7 +866,7 @@ Imports System.Text
         Catch ex As Exception
             Throw
         Finally
-            rep = Nothing
+            rep.Dispose()
         End Try
 
     End Function
@@ -876,8 +878,9 @@ Imports System.Text
         sql.AppendLine("SELECT Empresa_cvm, Obra_cvm, NumContrato_cvm, Num_cvm")
         sql.AppendLine("FROM contratovendaMedicao")
         sql.AppendLine("INNER JOIN ContratoVenda")
-        sql.AppendLine("ON ContratoVenda.NumContrato_conv = Num_cvm")
+        sql.AppendLine("ON ContratoVenda.NumContrato_conv = NumContrato_cvm")
         sql.AppendLine("AND ContratoVenda.Empresa_conv = Empresa_cvm")
+        sql.AppendLine("AND ContratoVenda.Obra_conv = Obra_cvm")
         sql.AppendLine(String.Format("WHERE Empresa_cvm = {0} AND Obra_cvm = '{1}'", empresa, TextoSql(obra)))
         sql.AppendLine(String.Format("AND NumContrato_cvm = {0}", numContrato))
         sql.AppendLine("AND UtilizarCodServicoFiscal_cvm = 1")
