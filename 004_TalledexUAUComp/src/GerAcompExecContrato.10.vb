@@ -83,7 +83,7 @@ Partial Public Class GerAcompExecContrato
 
                 If rsMed.RowCount > 0 Then
                     validadeAcomp.AcompValido = False
-                    validadeAcomp.MensValidacao = String.Format("Não é possível remover o Acompanhamento {0}, pois está sendo utilizado na {1} medição de código {1}.", acomp.Cod_aec, rsMed.Cod_med)
+                    validadeAcomp.MensValidacao = String.Format("Não é possível remover o Acompanhamento {0}, pois está sendo utilizado na medição de código {1}.", acomp.Cod_aec, rsMed.Cod_med)
                     Return validadeAcomp
                 End If
 
