@@ -99,7 +99,7 @@ Partial Public Class GerAcompExecContrato
                     lisDict.Add(_AcServicoEstrut.Parameters.NumTarFunc_AcEst, acompServ.NumTarFunc)
 
                     If excluirApontUnid Then
-                        lisDictTarefaAcompServ.Add(_TarefaAcServicoFunc.Parameters.NumAcs_tac, acompServ.NumAcompServ)
+                        If acompServ.NumAcompServ = 0 Then lisDictTarefaAcompServ.Add(_TarefaAcServicoFunc.Parameters.NumAcs_tac, acompServ.NumAcompServ)
                     Else
                         lisDictTarefaAcompServ.Add(_TarefaAcServicoFunc.Parameters.NumTarFunc_tac, acompServ.NumTarFunc)
 
@@ -387,7 +387,7 @@ Partial Public Class GerAcompExecContrato
                 .AppendLine("  AND DtInicio_aec =  '" & Replace(dataIniAec, "'", "''") & "' ")
                 .AppendLine("  AND DtFim_aec =  '" & Replace(dataFimAec, "'", "''") & "' ")
                 .AppendLine("  AND Sequencia_aec =  '" & Replace(sequencia, "'", "''") & "' ")
-                .AppendLine("  AND Porc_aec =  " & Porc_aec & " ")
+                .AppendLine("  AND Porc_aec =  " & Porc_aec.ToString(System.Globalization.CultureInfo.InvariantCulture) & " ")
                 .AppendLine("  AND ISNULL(CodMed_aec,0) = 0 ")
                 ' A blank codItem drops the item filter. codItem must not be Nothing, because Trim
                 ' is called on it.
