@@ -135,8 +135,6 @@ Partial Public Class GerAcompExecContrato
                         .NumPas_AcOrc = nPas
                     End With
 
-                    'Grava a tabela AcompExeOrcamento
-                    InserirAcomExeOrcamento(player)
                 End If
 
                 'OBS: Vínculo com as aplicações de acordo com o valor do campo "Porc_aec" (Porcentagem de execução) 
@@ -299,6 +297,9 @@ Partial Public Class GerAcompExecContrato
 
                         .Num_pas = nPas
                     End With
+
+                    'Grava a tabela AcompExeOrcamento
+                    InserirAcomExeOrcamento(player)
 
                     'Grava a tabela PlanilhaAcServico
                     pasrepository.Insert(pas)
