@@ -65,7 +65,7 @@ Partial Public Class GerAcompExecContrato
 
         Try
 
-            If sequencia.Trim <> "" Then
+            If sequencia.Trim <> "" AndAlso sequencia.Trim <> "0" Then
                 Dim vArray = sequencia.Replace("'", "").Replace(" ", "").Split(",").ToArray()
                 sequencia = "'" & String.Join("','", vArray) & "'"
             End If
