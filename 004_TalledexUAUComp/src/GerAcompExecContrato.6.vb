@@ -58,7 +58,7 @@ Partial Public Class GerAcompExecContrato
                        "     AND AcExeContPl.Prod_AcPl =     " & produtoSel &
                        "     AND AcExeContPl.ContratoPl_AcPl =  " & contratoPl &
                        "     AND AcExeContPl.NumPer_AcPl IN ( " & numperson & ") " &
-                       " GROUP BY AcExeContPl.NumPer_AcPl, AcompExecContrato.qtde_aec, AcompExecContrato.Contrato_aec   UNION ALL (" &
+                       " GROUP BY AcExeContPl.NumPer_AcPl, AcompExecContrato.Contrato_aec   UNION ALL (" &
                        "   (" &
                        "  SELECT AcServico.NumPer_acs, COALESCE(SUM(AcServico.Qtde_acs),0) AS Qtde2, AcServico.ContratoServ_acs" &
                        "      FROM   AcServico" &
