@@ -61,7 +61,7 @@ ByVal QtdDigitada As Double) As ResultadoExecucao
                         ' With no earlier records, the typed quantity alone must not exceed 1.
                         If rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value.Equals(DBNull.Value) AndAlso QtdDigitada <= 1 Then
                             resultadoExec.Sucesso = True
-                        ElseIf (rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value + QtdDigitada) <= 1 Then
+                        ElseIf Not rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value.Equals(DBNull.Value) AndAlso (rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value + QtdDigitada) <= 1 Then
                             resultadoExec.Sucesso = True
                         Else
                             resultadoExec.Sucesso = False
