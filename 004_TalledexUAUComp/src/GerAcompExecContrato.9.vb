@@ -302,6 +302,7 @@ Partial Public Class GerAcompExecContrato
 																		CInt(acompServUnid.ListaAcompUnidServ(j).NumPerson),
 																		acompServUnid.ListaAcompUnidServ(j).QtdeAcomp,
 																		acompServUnid.ListaAcompUnidServ(j).Retrabalho)
+							If Not validadeAcomp.AcompValido Then Return validadeAcomp
 						End If
 					Next
 				Else
