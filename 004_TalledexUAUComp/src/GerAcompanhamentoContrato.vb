@@ -330,7 +330,7 @@ Public Class GerAcompanhamentoContrato
             Return False
         End If
         For Each seqStr As String In seqList
-            If seqStr.StartsWith(seqPrefix) Then Return True
+            If seqStr = seqPrefix OrElse seqStr.StartsWith(seqPrefix & ".") Then Return True
         Next
         Return False
     End Function
