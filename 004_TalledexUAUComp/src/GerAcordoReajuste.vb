@@ -51,7 +51,11 @@ Public Class GerAcordoReajuste
 
             ' No row for the key means a new agreement, which needs insert permission; an existing
             ' one needs change permission instead.
-            If ConsultarAcordoReajustePorChave(infoAcordoReajuste.Num_Reaj).DefaultView.EOF = True Then
+            Dim semRegistro As Boolean
+            Using acordoExistente As Repositorio.AcordoReajuste = ConsultarAcordoReajustePorChave(infoAcordoReajuste.Num_Reaj)
+                semRegistro = acordoExistente.DefaultView.EOF
+            End Using
+            If semRegistro = True Then
                 ' Permission is checked for the user stored on the record, not for the caller of
                 ' this method.
                 validacao = gerPermissao.UsuarioPossuiPermissao(infoAcordoReajuste.UsrCad_Reaj, OpcoesPermissoes.FLACORDOTRAB, EnumPermissaoUAU.Inclusao)
