@@ -149,8 +149,7 @@ Public Class GerAmbTrabGeral
     Private Function ValidarExclusaoAmbTrabGeral(infoAmbTrabGeral As AmbTrabalhoGeralInfo) As ResultadoExecucao
         Try
             Dim resExec As New ResultadoExecucao
-            Dim repAmbTrabalho As New AmbienteTrabalho
-            Dim repRiscoAmbTrab As New RiscoAmbTrab
+            Using repAmbTrabalho As New AmbienteTrabalho, repRiscoAmbTrab As New RiscoAmbTrab
 
             resExec.Sucesso = True
             resExec.AddMensagem("Não foi possível realizar a exclusão do ambiente de trabalho pelo(s) seguinte(s) motivo(s):")
@@ -187,7 +186,12 @@ Public Class GerAmbTrabGeral
 
             End With
 
+            If resExec.Sucesso Then
+                resExec.LimparMensagem()
+            End If
+
             Return resExec
+            End Using
 
         Catch ex As Exception
             Throw
@@ -202,7 +206,7 @@ Public Class GerAmbTrabGeral
     Public Function GravarAmbGeralTrabalho(infoAmbTrabalho As AmbTrabalhoGeralInfo, ByVal usuarioLogado As String) As ResultadoExecucao
 
         Try
-            Dim repAmbTrabalho As New AmbTrabalhoGeral
+
             Dim resExec As New ResultadoExecucao
             Dim permissaoUsu As New GerPermissoes
             Dim valPermissao As New Seguranca.ValidadePermissao
@@ -222,6 +226,7 @@ Public Class GerAmbTrabGeral
                 Return resExec
             End If
 
+            Using repAmbTrabalho As New AmbTrabalhoGeral
             With repAmbTrabalho
                 ' Whether the record exists decides both the action and the permission checked: a
                 ' missing key needs Inclusao and leads to an insert, an existing one needs
@@ -249,6 +254,7 @@ Public Class GerAmbTrabGeral
 
                 End If
             End With
+            End Using
 
             Return resExec
         Catch ex As Exception
@@ -514,7 +520,6 @@ Public Class GerAmbTrabGeral
             Dim resExec As New ResultadoExecucao
             Dim permissaoUsu As New GerPermissoes
             Dim valPermissao As New Seguranca.ValidadePermissao
-            Dim repRiscoAmbTrabalho As New RiscoAmbTrab
 
             resExec.Sucesso = True
             With infoRiscoAmbiente
@@ -527,6 +532,7 @@ Public Class GerAmbTrabGeral
                 Return resExec
             End If
 
+            Using repRiscoAmbTrabalho As New RiscoAmbTrab
             With repRiscoAmbTrabalho
                 ' The risk key has three parts. The same code under a different table type counts
                 ' as a separate risk and leads to an insert.
@@ -550,6 +556,7 @@ Public Class GerAmbTrabGeral
                     End If
                 End If
             End With
+            End Using
 
             Return resExec
         Catch ex As Exception
@@ -615,7 +622,7 @@ Public Class GerAmbTrabGeral
             Dim resExec As New ResultadoExecucao
             Dim permissaoUsu As New GerPermissoes
             Dim valPermissao As New Seguranca.ValidadePermissao
-            Dim repEPIAmbTrabalho As New EPIAmbTrabalho
+
 
             resExec.Sucesso = True
 
@@ -629,6 +636,7 @@ Public Class GerAmbTrabGeral
                 Return resExec
             End If
 
+            Using repEPIAmbTrabalho As New EPIAmbTrabalho
             With repEPIAmbTrabalho
                 ' The EPI key adds the equipment code to the three risk key parts, so one risk can
                 ' hold many EPIs, but only one row per piece of equipment.
@@ -652,6 +660,7 @@ Public Class GerAmbTrabGeral
                     End If
                 End If
             End With
+            End Using
 
             Return resExec
         Catch ex As Exception
