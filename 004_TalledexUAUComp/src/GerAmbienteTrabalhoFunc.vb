@@ -864,6 +864,7 @@ Public Class GerAmbienteTrabalhoFunc
             End With
 
             resultado = ValidarDadosDoAmbienteTrabFunc(infoAmb)
+            If Not resultado.Sucesso Then Return resultado
 
             Using ColAmbienteTrabFunc As New AmbienteTrabFunc
                 With ColAmbienteTrabFunc
@@ -1179,6 +1180,7 @@ Public Class GerAmbienteTrabalhoFunc
             End With
 
             resultado = ValidarDadosDoRisco(infoRisco)
+            If Not resultado.Sucesso Then Return resultado
 
             Using ColRiscoAmbTrabFunc As New RiscoAmbTrabFunc
                 With ColRiscoAmbTrabFunc
@@ -2224,8 +2226,7 @@ Public Class GerAmbienteTrabalhoFunc
                 .DataAlt_InsApFunc = Date.Now
             End With
 
-            resultado = New ResultadoExecucao
-            resultado.Sucesso = True
+            resultado = ValidarDadosInsalubAposentFunc(infoInsApos)
 
             ' The transaction belongs to the current thread. It is committed on success and rolled
             ' back on refusal or exception.
@@ -2713,8 +2714,8 @@ Public Class GerAmbienteTrabalhoFunc
                 .DataAlt_ResAmbTr = Date.Now
             End With
 
-            resultado = New ResultadoExecucao
-            resultado.Sucesso = True
+            resultado = ValidarDadosRespAmbTrab(infoResp)
+            If Not resultado.Sucesso Then Return resultado
 
             ' The transaction belongs to the current thread. It is committed on success and rolled
             ' back on refusal or exception.
