@@ -130,20 +130,22 @@ Partial Public Class GerAnexo
                 End If
             End If
 
-            Directory.GetAccessControl(caminhoGravar)
-
             If Not Directory.Exists(caminhoGravar) Then
                 Throw New Exception("O diretório informado não existe ou o sistema não tem acesso!")
             End If
 
+            Directory.GetAccessControl(caminhoGravar)
+
             Dim fileStream As New FileStream(caminhoGravar & nomeArquivo, FileMode.Create)
             Dim caminhoCriado = fileStream.Name
 
-            fileMemoryStream.WriteTo(fileStream)
-
-            fileMemoryStream.Close()
-            fileStream.Close()
-            fileStream.Dispose()
+            Try
+                fileMemoryStream.WriteTo(fileStream)
+            Finally
+                fileMemoryStream.Close()
+                fileStream.Close()
+                fileStream.Dispose()
+            End Try
 
             Return caminhoCriado
         Catch ex As Exception
@@ -187,14 +189,14 @@ Partial Public Class GerAnexo
             objArqVinculado.Where.Identificador_arq.Operator = WhereParameter.Operand.EQUAL
             objArqVinculado.Where.Identificador_arq.Value = chave
 
+            If origem = 0 Then
+                origem = OrigemArquivo.GerAnexo
+            End If
+
             objArqVinculado.Where.Origem_arq.Operator = WhereParameter.Operand.EQUAL
             objArqVinculado.Where.Origem_arq.Value = Convert.ToByte(origem)
 
             objArqVinculado.Query.Load()
-
-            If origem = 0 Then
-                origem = OrigemArquivo.GerAnexo
-            End If
 
             If objArqVinculado.RowCount = 0 Then
                 'caso não esteja inseri o caminho do arquivo
