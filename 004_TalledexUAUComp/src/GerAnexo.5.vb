@@ -127,6 +127,9 @@ Partial Public Class GerAnexo
                                 resultado.AddMensagem("Parâmetros inválidos - Empresa ou caixa de obra inexistentes!")
                             End If
                         End Using
+                    Else
+                        resultado.Sucesso = False
+                        resultado.AddMensagem("Parâmetros fora do padrão (Empresa, Caixa de obra)!")
                     End If
 
                 Case "proposta"
@@ -153,6 +156,9 @@ Partial Public Class GerAnexo
                                 resultado.Sucesso = False
                                 resultado.AddMensagem("Parâmetros fora do padrão (Proposta)!")
                             End If
+                        Else
+                            resultado.Sucesso = False
+                            resultado.AddMensagem("Parâmetros fora do padrão (Proposta)!")
                         End If
                     End Using
 
@@ -312,6 +318,9 @@ Partial Public Class GerAnexo
             resultado.Sucesso = False
             resultado.AddMensagem("Problema na Execução!")
             Return resultado
+        Finally
+            objContrato.Dispose()
+            objProposta.Dispose()
         End Try
     End Function
 
