@@ -382,7 +382,7 @@ Partial Public Class GerAnexo
                 ' quotes.
                 .AppendFormat("'{0}',", Replace(comentarioInfo.NumDoc_Com, "'", "''"))
                 .AppendFormat("'{0}',", Replace(comentarioInfo.User_Com, "'", "''"))
-                .AppendFormat("'{0}',", Format(Now, "MM/dd/yyyy HH:mm:ss.fff"))
+                .AppendFormat("'{0}',", Format(comentarioInfo.DataHora_Com, "MM/dd/yyyy HH:mm:ss.fff"))
                 .AppendFormat("{0},", comentarioInfo.Tipo_Com)
                 .AppendFormat("'{0}',", Replace(comentarioInfo.Comentario_Com, "'", "''"))
                 .AppendFormat("'{0}',", Replace(comentarioInfo.UsrLogin_Com, "'", "''"))
