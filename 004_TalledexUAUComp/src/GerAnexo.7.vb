@@ -386,7 +386,7 @@ Partial Public Class GerAnexo
 
             ' With paths and both dates, only the first path is used, together with the date
             ' range.
-            If CaminhoArq IsNot Nothing And DataInicio <> Nothing And DataFim <> Nothing Then
+            If CaminhoArq IsNot Nothing AndAlso CaminhoArq.Count > 0 And DataInicio <> Nothing And DataFim <> Nothing Then
                 strSQL.AppendLine(" WHERE ")
                 strSQL.AppendLine(" Caminho_harq like '%" + Replace(CaminhoArq(0), "'", "''") + "%'")
                 ' DATEADD(DAY, 0, DATEDIFF(DAY, 0, x)) cuts the time off, so a record at 18:30 on
