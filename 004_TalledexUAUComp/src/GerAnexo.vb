@@ -83,6 +83,7 @@ Partial Public Class GerAnexo
             ' No rows of this type for the key means its bit must be cleared; any row means it
             ' must be set.
             rst = ConsultarRegistrosDoTipoDeAnexo(tpAnexo, constanteChave, empresa)
+            If rst Is Nothing Then Return sqlDeAtualizacao
             'If tipo anexo block not has any record related with anexoAddValue, then shoul remove AnexoAddValue from table Anexo
             If rst.EOF Then
                 tipoAtualizacao = TipoAtualizacaoAnexo.Remove
@@ -273,13 +274,13 @@ Partial Public Class GerAnexo
                 Dim blnLerAnexo As Boolean
                 Dim byValAnexo As Integer = 0
                 blnLerAnexo = (repAnexoChaveVinculo.RowCount > 0)
+                If RetornarConstanteValor(strConstChave, TipoValor.ConstNormal, False).ToUpper() = "REGISTRONAOCONFORMIDADE" AndAlso strValorChave.LastIndexOf("-") >= 0 Then
+                    ' For this constant, the key value loses its last hyphen and everything
+                    ' after it; "A-B-C" becomes "A-B". A value with no hyphen is kept whole.
+                    strValorChave = strValorChave.Substring(0, strValorChave.LastIndexOf("-"))
+                End If
                 While blnLerAnexo
                     rst = New UAUADODB.Recordset
-                    If RetornarConstanteValor(strConstChave, TipoValor.ConstNormal, False).ToUpper() = "REGISTRONAOCONFORMIDADE" Then
-                        ' For this constant, the key value loses its last hyphen and everything
-                        ' after it; "A-B-C" becomes "A-B".
-                        strValorChave = strValorChave.Substring(0, strValorChave.LastIndexOf("-"))
-                    End If
                     rst = ConsultarAnexoTabela(repAnexoChaveVinculo.CampoAnexo_acv,
                                                 repAnexoChaveVinculo.Tabela_acv,
                                                 repAnexoChaveVinculo.Chave_acv,
@@ -290,8 +291,9 @@ Partial Public Class GerAnexo
                     ' A mapped table with no row for the key gets no statement.
                     If Not rst.EOF Then
                         If Not rstTipo.EOF Then
-                            ' A null or zero field leaves byValAnexo as it was, so the bit test
-                            ' below reads it as unset.
+                            ' byValAnexo is reset for each table, so a null or zero field leaves
+                            ' it at 0 and the bit test below reads it as unset.
+                            byValAnexo = 0
                             If Val(rst.Fields(repAnexoChaveVinculo.CampoAnexo_acv).Value & "") <> 0 Then
                                 byValAnexo = CInt(rst.Fields(repAnexoChaveVinculo.CampoAnexo_acv).Value)
 
@@ -320,8 +322,9 @@ Partial Public Class GerAnexo
                                 ' The returned script then holds only statements that were never
                                 ' run.
                                 If blnPodeExecutar Then
-                                    Dim _dao As New SqlClientEntity
-                                    _dao.ExecuteSql(sbSQL.ToString)
+                                    Using _dao As New SqlClientEntity
+                                        _dao.ExecuteSql(sbSQL.ToString)
+                                    End Using
                                     sbSQL.Remove(0, sbSQL.Length)
                                 End If
                             End If
@@ -344,8 +347,9 @@ Partial Public Class GerAnexo
                                 End If
 
                                 If blnPodeExecutar Then
-                                    Dim _dao As New SqlClientEntity
-                                    _dao.ExecuteSql(sbSQL.ToString)
+                                    Using _dao As New SqlClientEntity
+                                        _dao.ExecuteSql(sbSQL.ToString)
+                                    End Using
                                     sbSQL.Remove(0, sbSQL.Length)
                                 End If
                             End If
