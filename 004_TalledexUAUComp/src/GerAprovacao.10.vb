@@ -109,17 +109,36 @@ Partial Public Class GerAprovacao
                   OUTER APPLY (SELECT
 						            ROUND(ISNULL(SUM(Valor_trans), 0), 2) AS ValorTransporte
 					            FROM Transporte
-					            WHERE Transporte.Empresa_Trans = ItensSimulados.Empresa_sim
-		                        AND Transporte.Numcot_trans = ItensSimulados.cotacao_sim
-		                        AND Transporte.CondPag_trans = ItensSimulados.Condicao_Sim
-		                        AND Transporte.CodForn_trans = ItensSimulados.CodForn_Sim
+					            WHERE Transporte.Empresa_Trans = Simulacoes.Empresa_sml
+		                        AND Transporte.Numcot_trans = Simulacoes.NumCot_sml
+		                        AND EXISTS (SELECT 1 FROM ItensSimulados its2
+		                                     WHERE its2.Empresa_sim = Transporte.Empresa_Trans
+		                                       AND its2.cotacao_sim = Transporte.Numcot_trans
+		                                       AND its2.NumSimu_sim = Simulacoes.Numero_Sml
+		                                       AND its2.Condicao_Sim = Transporte.CondPag_trans
+		                                       AND its2.CodForn_Sim = Transporte.CodForn_trans
+		                                    UNION ALL
+		                                    SELECT 1 FROM ItensSimuladosServ its3
+		                                     WHERE its3.Empresa_SimServ = Transporte.Empresa_Trans
+		                                       AND its3.Cotacao_SimServ = Transporte.Numcot_trans
+		                                       AND its3.NumSimu_SimServ = Simulacoes.Numero_Sml
+		                                       AND its3.Condicao_SimServ = Transporte.CondPag_trans
+		                                       AND its3.CodForn_SimServ = Transporte.CodForn_trans)
 							) AS Transporte
                   OUTER APPLY (
 						              SELECT MIN(parcela_cot.Dtvenc_parc) AS Data_Venc 
 								      FROM Parcela_cot
-								         WHERE  Parcela_cot.Empresa_parc = itenssimulados.Empresa_sim
-								         AND Parcela_cot.NumCot_parc = itenssimulados.cotacao_sim
-								         AND parcela_cot.CondPag_parc = itenssimulados.Condicao_Sim
+								         WHERE  Parcela_cot.Empresa_parc = Simulacoes.Empresa_sml
+								         AND Parcela_cot.NumCot_parc = Simulacoes.NumCot_sml
+								         AND parcela_cot.CondPag_parc IN (SELECT its4.Condicao_Sim FROM ItensSimulados its4
+								                                           WHERE its4.Empresa_sim = Simulacoes.Empresa_sml
+								                                             AND its4.cotacao_sim = Simulacoes.NumCot_sml
+								                                             AND its4.NumSimu_sim = Simulacoes.Numero_Sml
+								                                          UNION
+								                                          SELECT its5.Condicao_SimServ FROM ItensSimuladosServ its5
+								                                           WHERE its5.Empresa_SimServ = Simulacoes.Empresa_sml
+								                                             AND its5.Cotacao_SimServ = Simulacoes.NumCot_sml
+								                                             AND its5.NumSimu_SimServ = Simulacoes.Numero_Sml)
 					      ) Parcela_cot
                   LEFT JOIN (
                            SELECT totPreco.Empresa_sim AS Empresa_sim,
@@ -130,6 +149,9 @@ Partial Public Class GerAprovacao
                                       SELECT DISTINCT ItensSimulados.Empresa_sim,
                                              ItensSimulados.NumSimu_sim,
                                              ItensSimulados.cotacao_sim,
+                                             ItensSimulados.CodIns_Sim,
+                                             ItensSimulados.CodForn_Sim,
+                                             ItensSimulados.Condicao_Sim,
                                              (
                                                  (
                                                      CASE 
@@ -185,6 +207,9 @@ Partial Public Class GerAprovacao
                                       SELECT ItensSimulados.Empresa_SIM,
                                              ItensSimulados.NumSimu_sim,
                                              ItensSimulados.cotacao_sim,
+                                             NULL,
+                                             NULL,
+                                             NULL,
                                              SUM(Preco_Sim * QtdeSimu_Sim) AS TotalMeta
                                       FROM   ItensSimulados
                                              INNER JOIN Cotacao
