@@ -663,7 +663,7 @@ Partial Public Class GerAprovacao
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Dispose()
+        GC.SuppressFinalize(Me)
     End Sub
 
 End Class
