@@ -158,7 +158,7 @@ Partial Public Class GerAprovacao
             End If
 
             ' Internal-mail failures also mark the result as failed. When both kinds occur,
-            ' Mensagem is left holding the internal-mail details.
+            ' Mensagem holds both sets of details, since its setter appends.
             If mensagemErroChatInterno.Length > 0 Then
                 resultadoEmEmail.Sucesso = False
                 resultadoEmEmail.Mensagem = "Para o(s) usuário(s) abaixo, não foi possível realizar a notificação via correio eletrônico do UAU."
@@ -285,7 +285,7 @@ Partial Public Class GerAprovacao
                         End If
                 End Select
 
-                If listaDepartamento.Count = 0 Then
+                If listaDepartamento Is Nothing OrElse listaDepartamento.Count = 0 Then
                     Return listaRetorno
                 End If
             Else
@@ -428,6 +428,7 @@ Partial Public Class GerAprovacao
 
     Public Function ExcluirAprovacaoNaoConcluidaPorObra(tipoDoProcesso As EnTipoAprovacao, codigoEmpresa As Integer, codigoObra As String) As ResultadoExecucao
         Dim resultado As New ResultadoExecucao
+        resultado.Sucesso = True
         Try
 
             ' Simulacao has no case here, so nothing is deleted for it by site, although the
@@ -470,9 +471,8 @@ Partial Public Class GerAprovacao
                     resultado = classeAprovacao.ExcluirAprovacaoNaoConcluidaPorObra(codigoEmpresa, codigoObra)
             End Select
 
-            ' Sucesso is set True whatever the callee returned, and also for a type with no
-            ' case. From this method, failures surface only as exceptions.
-            resultado.Sucesso = True
+            ' Sucesso starts True, so a type with no case reports success; otherwise the
+            ' callee's result is returned as is.
             Return resultado
         Catch ex As Exception
             Throw
