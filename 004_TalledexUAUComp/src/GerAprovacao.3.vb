@@ -510,9 +510,15 @@ Partial Public Class GerAprovacao
 
                 aprovEmpresa = Me.ConsultarAprovacaoObra(empresa, obra, EnTipoAprovacaoDepto.PedidoExtrapolado)
 
-                ' Unlike the count functions, the company-level over-budget row is tried here
-                ' before the site's fixed count.
+                ' As in the count functions, the site's fixed count is checked before the
+                ' company-level over-budget row.
                 If aprovEmpresa.RowCount = 0 Then
+
+                    objAprovObra = objAprovObra.ConsultarObraAprovacoesPorChave(empresa, obra)
+
+                    If objAprovObra.RowCount > 0 AndAlso MetodosGerais.Dbl(objAprovObra.NumAprovItemExtrapolado_oa) > 0 Then
+                        Return New AprovEmpresa
+                    End If
 
                     aprovEmpresa = Me.ConsultarEmpresaAprovacao(empresa, EnTipoAprovacaoDepto.PedidoExtrapolado)
 
