@@ -177,7 +177,9 @@ Partial Public Class GerAprovacao
 
                     If pedidosNaoCotados = True Then
                         pWhere = oItemCotServico.Where.TearOff.Cotacao_ServTemp
-                        pWhere.Operator = WhereParameter.Operand.IS_NOT_NULL
+                        pWhere.UseParameter = False
+                        pWhere.Operator = WhereParameter.Operand.IsNullOrEqual
+                        pWhere.Value = 0
                         .Query.AddWhereParemeter(pWhere)
                     End If
 
@@ -210,6 +212,10 @@ Partial Public Class GerAprovacao
                     .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Tipo_ped", SqlDbType.Int, WhereParameter.Operand.IN_LIST, tipoPedidoServico)
                 End With
                 sbUnion.AppendLine(oUsuarioServ.Query.GenerateSQL("AND"))
+            End If
+
+            If sbUnion.Length = 0 Then
+                Return oUsuarioMat
             End If
 
             ' Wrapping the union in a derived table lets one ORDER BY sort the combined rows.
