@@ -107,7 +107,9 @@ Partial Public Class GerAprovacao
 
                                     Case EnTipoAprovacaoDepto.PedidoCompra
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.PedidoDeCompraMaterial, item.empresa, item.obra)
-                                        resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.PedidoDeCompraServico, item.empresa, item.obra)
+                                        If resultado.Sucesso Then
+                                            resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.PedidoDeCompraServico, item.empresa, item.obra)
+                                        End If
 
                                     Case EnTipoAprovacaoDepto.Medicao
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.Medicao, item.empresa, item.obra)
@@ -119,7 +121,9 @@ Partial Public Class GerAprovacao
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.Planejamento, item.empresa, item.obra)
                                         ' Besides deleting pending planning approvals, planning
                                         ' also resets the item approval selection for the company.
-                                        resultado = gerAprovacaoPlanej.AlterarSelecaoAprovacaoItem(item.empresa)
+                                        If resultado.Sucesso Then
+                                            resultado = gerAprovacaoPlanej.AlterarSelecaoAprovacaoItem(item.empresa)
+                                        End If
 
 
                                     Case EnTipoAprovacaoDepto.ConfirmacaoCotacao
@@ -229,9 +233,9 @@ Partial Public Class GerAprovacao
                             End If
                         End If
 
-                        ' Any processing message collected so far makes this target roll back
+                        ' A failed deletion or insert for this target makes it roll back
                         ' instead of committing.
-                        If String.IsNullOrEmpty(mensEmpresaObra) Then
+                        If resultado.Sucesso Then
                             tm.CommitTransaction()
                         Else
                             tm.RollbackTransaction()
