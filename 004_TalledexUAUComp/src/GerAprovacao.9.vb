@@ -144,6 +144,8 @@ Partial Public Class GerAprovacao
 
             If resultValidaAprovacao.Sucesso Then
                 result = procPagamento.AprovarProcesso(empresa, obra, numero, parcela, tipoDoc, GerProcessoPagamento.StatusAprovacaoProcesso.Sim, login, False)
+            Else
+                result = resultValidaAprovacao
             End If
 
             Return result
@@ -161,6 +163,8 @@ Partial Public Class GerAprovacao
 
             If resultValidaAprovacao.Sucesso Then
                 result = procPagamento.AprovarProcesso(empresa, obra, numero, parcela, tipoDoc, GerProcessoPagamento.StatusAprovacaoProcesso.Nao, login, False)
+            Else
+                result = resultValidaAprovacao
             End If
 
             Return result
