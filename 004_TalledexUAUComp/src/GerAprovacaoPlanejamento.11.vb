@@ -233,6 +233,9 @@ Partial Public Class GerAprovacaoPlanejamento
                 solicitacaoAprovacaoPLInfo.NumParc_sap = parcela
             End If
             resultadoExecucao = Me.InserirSolicitacaoAprovacaoPlanejamento(solicitacaoAprovacaoPLInfo)
+            If Not resultadoExecucao.Sucesso Then
+                Return resultadoExecucao
+            End If
             ' The new header's code is read back as the highest one right after the insert, so
             ' nothing that inserts another header may run between these two calls. Every item
             ' below is tied to this number.
@@ -334,9 +337,12 @@ Partial Public Class GerAprovacaoPlanejamento
 
                     'valor de impacto de planejamento pode dar valores positivos ou negativos
                     ValorSolic = ValorSolic + itensSolicitacaoAprovacaoPLInfo.ValorSolicitado_isap
-                    ' Each insert replaces resultadoExecucao. Only the header update and the
-                    ' final status below reach the caller.
+                    ' Each insert replaces resultadoExecucao. A failed insert is returned to the
+                    ' caller at once.
                     resultadoExecucao = Me.InserirItensSolicitacaoAprovacaoPlanejamento(itensSolicitacaoAprovacaoPLInfo)
+                    If Not resultadoExecucao.Sucesso Then
+                        Return resultadoExecucao
+                    End If
                 End If
             Next
             ' The item object is created before the loop, so it is never Nothing here. If no
