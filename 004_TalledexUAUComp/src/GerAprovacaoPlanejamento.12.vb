@@ -59,8 +59,8 @@ Partial Public Class GerAprovacaoPlanejamento
         End Try
     End Function
     ''' <summary>
-    ''' Saves one request per company and work listed. Records are filtered by company only, so two
-    ''' works of the same company receive the same records.
+    ''' Saves one request per company and work listed. Records are filtered by company and work, so
+    ''' each work receives only its own records.
     ''' </summary>
     Public Function GravarPlanejamento(ByVal listaEmpresasObras As String, ByVal codUsuario As String, ByVal listAprovacao As ValidacaoPlanejamento, Optional ByVal justificativa As String = "") As ResultadoExecucao
 
@@ -73,6 +73,7 @@ Partial Public Class GerAprovacaoPlanejamento
             Dim RegistrosPlanejamento As New List(Of PlanejamentoModelo)
             Dim RegistrosPlanejamentoAgrupado As New List(Of PlanejamentoModelo)
             Dim ItensBusca As New Object
+            Dim falhou As Boolean = False
 
             ItensBusca = String.Empty
 
@@ -87,11 +88,13 @@ Partial Public Class GerAprovacaoPlanejamento
                 bsv = obras.LoadSqlRecordset(ItensBusca)
 
                 While Not bsv.EOF
-                    RegistrosPlanejamentoAgrupado = RegistrosPlanejamento.FindAll(Function(x) x.EmpresaPl = bsv.Fields("Empresa").Value)
+                    RegistrosPlanejamentoAgrupado = RegistrosPlanejamento.FindAll(Function(x) x.EmpresaPl = bsv.Fields("Empresa").Value AndAlso x.ObraPl = bsv.Fields("Obra").Value)
 
-                    ' Overwritten on each pass; only the last company and work's result is
-                    ' returned.
-                    res = GravarSolicitacaoAprovacao(bsv.Fields("Empresa").Value, bsv.Fields("Obra").Value, codUsuario, RegistrosPlanejamentoAgrupado.ToArray, listAprovacao.Origem, listAprovacao.Cotacao, listAprovacao.Fornecedor, listAprovacao.Simulacao, justificativa, listAprovacao.Contrato, listAprovacao.Processo, listAprovacao.Parcela)
+                    ' The first failed company and work's result is kept; otherwise the last
+                    ' one is returned.
+                    Dim resObra As ResultadoExecucao = GravarSolicitacaoAprovacao(bsv.Fields("Empresa").Value, bsv.Fields("Obra").Value, codUsuario, RegistrosPlanejamentoAgrupado.ToArray, listAprovacao.Origem, listAprovacao.Cotacao, listAprovacao.Fornecedor, listAprovacao.Simulacao, justificativa, listAprovacao.Contrato, listAprovacao.Processo, listAprovacao.Parcela)
+                    If Not falhou Then res = resObra
+                    falhou = falhou OrElse Not resObra.Sucesso
 
                     bsv.MoveNext()
                 End While
@@ -110,6 +113,8 @@ Partial Public Class GerAprovacaoPlanejamento
 
         Catch ex As Exception
             Throw
+        Finally
+            If Not IsNothing(bsv) AndAlso bsv.State <> 0 Then bsv.Close()
         End Try
     End Function
 
@@ -369,23 +374,27 @@ Partial Public Class GerAprovacaoPlanejamento
                     precoAnterior = IIf(ListaValorCalculado.Item(1) > 0, ListaValorCalculado.Item(1), ListaValorCalculado.Item(4))
 
                 End If
-                ' Appended for every item, including items that are transferred. Any non-empty
-                ' text makes the whole result a failure at 341, even though earlier items were
-                ' saved.
-                MsgTransferencia += MontaMensagemTransferenciaItensSolicitacao(itemSolicPl.QdadeAnterior_isap, coefAnterior, precoAnterior, infoInsumo.G1G2_ins, itemSolicPl.Empresa_isap, itemSolicPl.Obra_isap,
+                ' Appended for every item; an item with a message is not altered below. Any
+                ' non-empty text makes the whole result a failure at 341, even though earlier
+                ' items were saved.
+                Dim msgItem As String = MontaMensagemTransferenciaItensSolicitacao(itemSolicPl.QdadeAnterior_isap, coefAnterior, precoAnterior, infoInsumo.G1G2_ins, itemSolicPl.Empresa_isap, itemSolicPl.Obra_isap,
                                                                                itemSolicPl.Ins_isap, itemSolicPl.PLMes_isap, itemSolicPl.Comp_isap, itemSolicPl.Item_isap, itemSolicPl.Contrato_isap, itemSolicPl.Prod_isap)
+                MsgTransferencia += msgItem
 
                 ' An empty month means no open month was found. The loop stops at this item, and
-                ' items handled in earlier iterations have already been passed to
+                ' items handled in earlier iterations without a message have already been passed to
                 ' AlterarItensSolicitacaoAprovacaoPlanejamento.
                 If Not String.IsNullOrEmpty(MesTransferencia) Then
-                    ' The month is captured before it is overwritten, so the comment records where
-                    ' the item came from.
-                    mesOrigem = itemSolicPl.PLMes_isap
-                    itemSolicPl.PLMes_isap = MesTransferencia
-                    ' Overwritten on each pass, so only the last item's result survives.
-                    res = AlterarItensSolicitacaoAprovacaoPlanejamento(itemSolicPl)
-                    If transferir Then GerarComentarioTransferenciaItemSolicitacao(itemSolicPl, UsuarioLogado, CType(mesOrigem, Date))
+                    If msgItem = "" Then
+                        ' The month is captured before it is overwritten, so the comment records where
+                        ' the item came from.
+                        mesOrigem = itemSolicPl.PLMes_isap
+                        itemSolicPl.PLMes_isap = MesTransferencia
+                        ' The first failed item's result is kept.
+                        Dim resItem As ResultadoExecucao = AlterarItensSolicitacaoAprovacaoPlanejamento(itemSolicPl)
+                        If res.Sucesso Then res = resItem
+                        If transferir Then GerarComentarioTransferenciaItemSolicitacao(itemSolicPl, UsuarioLogado, CType(mesOrigem, Date))
+                    End If
                 Else
                     MsgTransferencia = MsgTransferencia & "   " & Chr(7) & "   " & "Item:       " & itemSolicPl.Item_isap & vbNewLine & "   " & Chr(7) & "   " & "Serviço:    " & itemSolicPl.Comp_isap & vbNewLine & vbNewLine & "No momento do fechamento do mês, o planejamento pode ter sido alterado por outro usuário." & vbNewLine & "Reinicie o fechamento de mês e tente novamente!"
 
