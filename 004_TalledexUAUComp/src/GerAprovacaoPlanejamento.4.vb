@@ -110,6 +110,10 @@ Partial Public Class GerAprovacaoPlanejamento
                     End If
                     Resultado = AlterarSolicitacaoAprovacaoPlanejamento(objSapInfo)
                 End If
+
+                If Not Resultado.Sucesso Then
+                    Exit For
+                End If
             Next
 
             If Resultado.Sucesso Then
