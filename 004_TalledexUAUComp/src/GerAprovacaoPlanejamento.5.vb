@@ -234,7 +234,7 @@ Partial Public Class GerAprovacaoPlanejamento
                 .AddResultColumn("Prod_isap")
                 .AddResultColumn("COALESCE(Descricao_ppl, 'INDIRETO')", "Descricao_ppl")
                 .AddResultColumn("Contrato_isap")
-                .AddResultColumn("COALESCE(Nome_pes, 'INDIRETO')", "Nome_pes")
+                .AddResultColumn("COALESCE((SELECT pc.Nome_pes FROM Pessoas pc WHERE pc.Cod_pes = CodPes_ppl), 'INDIRETO')", "Nome_pes")
                 .AddResultColumn("Comp_isap")
                 .AddResultColumn("Descr_plt")
                 .AddResultColumn("NumSap_isap")
@@ -246,8 +246,8 @@ Partial Public Class GerAprovacaoPlanejamento
 
             With objItensSolicitacaoAprovacaoPlanejamento
                 ' PlanTotal is matched on the exact item and service, and PlanProd also on
-                ' Item_ppl. Pessoas is matched on the contract code itself against Cod_pes,
-                ' while the SQL queries above reach Pessoas through PlanProd.CodPes_ppl.
+                ' Item_ppl. The person name is read from Pessoas through PlanProd.CodPes_ppl,
+                ' as in the SQL queries above.
                 ' Missing product and person names fall back to 'INDIRETO' in the result
                 ' columns.
                 .Joins.Add("PlanTotal", JoinParameter.enumJoinType.LeftJoin)
