@@ -220,7 +220,8 @@ Partial Public Class GerAprovacaoPlanejamento
                     End If
                 Next
             End If
-            Dim listaSolicitacoes As String = String.Join(",", numerosSolicitacoes)
+            ' With no valid number the list becomes NULL, and IN(NULL) matches no rows.
+            Dim listaSolicitacoes As String = If(numerosSolicitacoes.Count = 0, "NULL", String.Join(",", numerosSolicitacoes))
             ' Single quotes are doubled so the value stays inside one SQL string literal. The
             ' value is passed to fn_ListEmpObr with ',' as the separator.
             Dim empresaObraSql As String = Replace(empresaObra, "'", "''")
