@@ -83,6 +83,7 @@ Partial Public Class GerAprovacaoPlanejamento
                 ' Resetting here makes the cache lookup go by month position within each record.
                 in11 = 0
             Loop
+            rec.Close()
 
             Return listaPlanejamentoModelo
 
@@ -138,6 +139,7 @@ Partial Public Class GerAprovacaoPlanejamento
                 listaPlanejamentoModelo.Add(planjamentoServico)
                 rec.MoveNext()
             Loop
+            rec.Close()
 
             Return listaPlanejamentoModelo
         Catch ex As Exception
