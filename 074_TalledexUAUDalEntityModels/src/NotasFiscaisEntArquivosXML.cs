@@ -97,7 +97,7 @@ namespace Talledex.UAU.Dal.Entity.Models
                 .AppendFormat(",\"Chave_nfe\":\"{0}\"",this.Chave_nfe)
                 .AppendFormat(",\"DataCad_nfe\":\"{0}\"",this.DataCad_nfe)
                 .AppendFormat(",\"Status_nfe\":{0}",this.Status_nfe)
-                .AppendFormat(",\"CNPJDestinatario_nfe\":{0}",this.CNPJDestinatario_nfe)
+                .AppendFormat(",\"CNPJDestinatario_nfe\":\"{0}\"",this.CNPJDestinatario_nfe)
                 .Append("}");
             
             return sb.ToString();
