@@ -46,9 +46,9 @@ Namespace ConsultasGerais
             Get
                 ' Numero_banco is both the first grid column and the only return column.
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                    Dim _coluna As New ColunaTipoParametro("Cód.", "Numero_banco", 90, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Cód.", "Numero_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Nome Banco", "Nome_banco", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Nome Banco", "Nome_banco", 300, GetType(String))
                     listaColunas.Add(_coluna)
                 End If
                 Return listaColunas

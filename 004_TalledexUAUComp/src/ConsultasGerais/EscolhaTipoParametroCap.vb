@@ -36,9 +36,9 @@ Namespace ConsultasGerais
             Get
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
 
-                    Dim _coluna As New ColunaTipoParametro("Cód.", "Codigo_cger", 90, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Cód.", "Codigo_cger", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Descrição", "Desc_cger", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Descrição", "Desc_cger", 300, GetType(String))
                     listaColunas.Add(_coluna)
 
                 End If

@@ -76,10 +76,10 @@ Partial Public Class EscolhaTipoParametroCategoriasDeTipoDeMovimentacao
 
                 Dim coluna As ColunaTipoParametro
 
-                coluna = New ColunaTipoParametro("Código", "Codigo_cger", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Código", "Codigo_cger", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descrição", "Desc_cger", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Desc_cger", 300, GetType(String))
                 listaColunas.Add(coluna)
 
             End If

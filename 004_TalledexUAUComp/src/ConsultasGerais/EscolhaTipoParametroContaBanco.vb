@@ -58,21 +58,21 @@ Namespace ConsultasGerais
         Public ReadOnly Property ColunasDaConsulta As ListColunaParametro
             Get
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                    Dim _coluna As New ColunaTipoParametro("Conta", "Conta_banco", 90, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Conta", "Conta_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Descrição", "Descri_banco", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Descrição", "Descri_banco", 300, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("DescriçãoBanco", "Nome_banco", 300, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("DescriçãoBanco", "Nome_banco", 300, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Agência", "Agencia_banco", 90, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Agência", "Agencia_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Tipo", "Tipo_banco", 90, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Tipo", "Tipo_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Descr. Tipo", "Tipo", 150, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Descr. Tipo", "Tipo", 150, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Status", "AtInat_banco", 90, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Status", "AtInat_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
-                    _coluna = New ColunaTipoParametro("Descr. Status", "Status_banco", 150, System.Type.GetType("String"))
+                    _coluna = New ColunaTipoParametro("Descr. Status", "Status_banco", 150, GetType(String))
                     listaColunas.Add(_coluna)
                 End If
                 Return listaColunas

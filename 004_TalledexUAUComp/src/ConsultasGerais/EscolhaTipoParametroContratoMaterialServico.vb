@@ -74,16 +74,16 @@ Partial Public Class EscolhaTipoParametroContratoMaterialServico
 
                 Dim coluna As ColunaTipoParametro
 
-                coluna = New ColunaTipoParametro("Cód. empresa", "Codigo_emp", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Cód. empresa", "Codigo_emp", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descr. empresa", "Desc_emp", 200, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descr. empresa", "Desc_emp", 200, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Cód. contrato", "Cod_cont", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Cód. contrato", "Cod_cont", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descr. contrato", "Objeto_cont", 200, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descr. contrato", "Objeto_cont", 200, GetType(String))
                 listaColunas.Add(coluna)
 
             End If

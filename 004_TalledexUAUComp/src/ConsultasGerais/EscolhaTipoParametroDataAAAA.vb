@@ -36,7 +36,7 @@ Namespace ConsultasGerais
             Get
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
 
-                    Dim _coluna As New ColunaTipoParametro("Data", "Conta_banco", 50, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Data", "Conta_banco", 50, GetType(String))
                     listaColunas.Add(_coluna)
 
                 End If

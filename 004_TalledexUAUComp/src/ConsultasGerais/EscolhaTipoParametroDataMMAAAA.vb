@@ -35,7 +35,7 @@ Namespace ConsultasGerais
         Public ReadOnly Property ColunasDaConsulta As ListColunaParametro
             Get
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                    Dim _coluna As New ColunaTipoParametro("Data", "Conta_banco", 90, System.Type.GetType("String"))
+                    Dim _coluna As New ColunaTipoParametro("Data", "Conta_banco", 90, GetType(String))
                     listaColunas.Add(_coluna)
                 End If
                 Return listaColunas

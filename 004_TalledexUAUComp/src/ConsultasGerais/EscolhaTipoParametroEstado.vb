@@ -99,16 +99,16 @@ Namespace ConsultasGerais
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
                     ' The columns are filled once, on the first read. The nation code and
                     ' description are shown next to the state, but only Desc_uf is returned.
-                    Dim ColunaAtual As New ColunaTipoParametro("Descr. UF", "Desc_uf", 90, Type.GetType("String"))
+                    Dim ColunaAtual As New ColunaTipoParametro("Descr. UF", "Desc_uf", 90, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Nome UF", "Nome_uf", 150, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Nome UF", "Nome_uf", 150, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Cód. Nação", "Codigo_Nacao", 90, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Cód. Nação", "Codigo_Nacao", 90, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Descr. Nação", "Descr_Nacao", 150, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Descr. Nação", "Descr_Nacao", 150, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
                 End If

@@ -82,25 +82,25 @@ Partial Public Class EscolhaTipoParametroFuncionarioNumCapRH
 
                 Dim coluna As ColunaTipoParametro
 
-                coluna = New ColunaTipoParametro("Matricula", "Num_CapRH", 90, Type.GetType("Integer"))
+                coluna = New ColunaTipoParametro("Matricula", "Num_CapRH", 90, GetType(Integer))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Código", "Cod_pes", 90, Type.GetType("Integer"))
+                coluna = New ColunaTipoParametro("Código", "Cod_pes", 90, GetType(Integer))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Nome funcionário", "Nome_pes", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Nome funcionário", "Nome_pes", 300, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Empresa lot", "Empresa_CapRH", 150, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Empresa lot", "Empresa_CapRH", 150, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Obra lot", "Obra_CapRH", 150, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Obra lot", "Obra_CapRH", 150, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Situação", "Descricao_SitF", 150, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Situação", "Descricao_SitF", 150, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Departamento", "Descr_cad", 150, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Departamento", "Descr_cad", 150, GetType(String))
                 listaColunas.Add(coluna)
 
 

@@ -73,10 +73,10 @@ Namespace ConsultasGerais
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
                     ' The columns are filled once, on the first read. The Código column reads
                     ' Cod_ins, the value that ColunaRetorno returns.
-                    Dim ColunaAtual As New ColunaTipoParametro("Código", "Cod_ins", 90, Type.GetType("String"))
+                    Dim ColunaAtual As New ColunaTipoParametro("Código", "Cod_ins", 90, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Descrição", "Descr_ins", 300, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Descrição", "Descr_ins", 300, GetType(String))
                     listaColunas.Add(ColunaAtual)
                 End If
                 Return listaColunas

@@ -82,19 +82,19 @@ Namespace ConsultasGerais
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
                     ' The columns are filled once. The six widths total 720, matching the
                     ' budget-number picker column for column.
-                    Dim ColunaAtual As New ColunaTipoParametro("Cód. Orçamento", "Cod_orc", 90, Type.GetType("String"))
+                    Dim ColunaAtual As New ColunaTipoParametro("Cód. Orçamento", "Cod_orc", 90, GetType(String))
                     listaColunas.Add(ColunaAtual)
-                    ColunaAtual = New ColunaTipoParametro("Descr. Orçamento", "Desc_orc", 150, Type.GetType("String"))
-                    listaColunas.Add(ColunaAtual)
-
-                    ColunaAtual = New ColunaTipoParametro("Cód. Obra", "Cod_obr", 90, Type.GetType("String"))
-                    listaColunas.Add(ColunaAtual)
-                    ColunaAtual = New ColunaTipoParametro("Descr. Obra", "Descr_obr", 150, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Descr. Orçamento", "Desc_orc", 150, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Cód. Empresa", "Codigo_emp", 90, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Cód. Obra", "Cod_obr", 90, GetType(String))
                     listaColunas.Add(ColunaAtual)
-                    ColunaAtual = New ColunaTipoParametro("Descr. Empresa", "Desc_emp", 150, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Descr. Obra", "Descr_obr", 150, GetType(String))
+                    listaColunas.Add(ColunaAtual)
+
+                    ColunaAtual = New ColunaTipoParametro("Cód. Empresa", "Codigo_emp", 90, GetType(String))
+                    listaColunas.Add(ColunaAtual)
+                    ColunaAtual = New ColunaTipoParametro("Descr. Empresa", "Desc_emp", 150, GetType(String))
                     listaColunas.Add(ColunaAtual)
                 End If
                 Return listaColunas

@@ -73,10 +73,10 @@ Namespace ConsultasGerais
                 ' The columns are filled once, on the first read. The Número column reads
                 ' Num_PergForm, which is the value ColunaRetorno returns.
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                    Dim ColunaAtual As New ColunaTipoParametro("Número", "Num_PergForm", 90, Type.GetType("String"))
+                    Dim ColunaAtual As New ColunaTipoParametro("Número", "Num_PergForm", 90, GetType(String))
                     listaColunas.Add(ColunaAtual)
 
-                    ColunaAtual = New ColunaTipoParametro("Descrição", "Descr_PergForm", 300, Type.GetType("String"))
+                    ColunaAtual = New ColunaTipoParametro("Descrição", "Descr_PergForm", 300, GetType(String))
                     listaColunas.Add(ColunaAtual)
                 End If
                 Return listaColunas

@@ -59,11 +59,11 @@ Partial Public Class EscolhaTipoParametroPessoasCodigo
             ' Columns are only added while the list is empty, so repeated reads return the same
             ' instance without duplicates.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Cód.", "Cod_pes", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Cód.", "Cod_pes", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Nome_pes", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Nome_pes", 300, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Cnpj", "Cpf_pes", 90, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Cnpj", "Cpf_pes", 90, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

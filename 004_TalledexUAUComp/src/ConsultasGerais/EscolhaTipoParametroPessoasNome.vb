@@ -55,11 +55,11 @@ Partial Public Class EscolhaTipoParametroPessoasNome
             ' Filled only while empty, so repeated reads return one list with no duplicate
             ' columns. The name column is 150 wide here.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Cód.", "Cod_pes", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Cód.", "Cod_pes", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Nome_pes", 150, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Nome_pes", 150, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Cnpj", "Cpf_pes", 90, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Cnpj", "Cpf_pes", 90, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

@@ -58,9 +58,9 @@ Partial Public Class EscolhaTipoParametroProdutoCodigo
             ' Columns are added only when the list is empty, so repeated reads do not duplicate
             ' them and always return the same instance.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Número", "NumProd_psc", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Número", "NumProd_psc", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Descricao_psc", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descricao_psc", 300, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

@@ -95,22 +95,22 @@ Partial Public Class EscolhaTipoParametroProdutoEmpObraCodigo
 
                 Dim coluna As ColunaTipoParametro
 
-                coluna = New ColunaTipoParametro("Produto", "NumProd_psc", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Produto", "NumProd_psc", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descrição Produto", "Descricao_psc", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição Produto", "Descricao_psc", 300, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Empresa", "Codigo_emp", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Empresa", "Codigo_emp", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descrição Empresa", "Desc_emp", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição Empresa", "Desc_emp", 300, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Obra", "Cod_obr", 90, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Obra", "Cod_obr", 90, GetType(String))
                 listaColunas.Add(coluna)
 
-                coluna = New ColunaTipoParametro("Descrição Obra", "Descr_obr", 300, Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição Obra", "Descr_obr", 300, GetType(String))
                 listaColunas.Add(coluna)
 
             End If

@@ -56,9 +56,9 @@ Partial Public Class EscolhaTipoParametroProdutoNumero
         Get
             ' Filled only while empty, so repeated reads reuse one list without duplicate columns.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Número", "NumProd_psc", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Número", "NumProd_psc", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Descricao_psc", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descricao_psc", 300, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

@@ -58,9 +58,9 @@ Partial Public Class EscolhaTipoParametroQuestionarioCodigo
             ' Filled only while empty, so repeated reads reuse one list and never add the columns
             ' twice.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Número", "Num_Form", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Número", "Num_Form", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Descr_Form", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descr_Form", 300, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

@@ -58,9 +58,9 @@ Partial Public Class EscolhaTipoParametroRespostasDescricao
             ' Columns are added only while the list is empty, so repeated reads return the same
             ' instance without duplicates.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Número", "Num_Resp", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Número", "Num_Resp", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Descr_Resp", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descr_Resp", 300, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

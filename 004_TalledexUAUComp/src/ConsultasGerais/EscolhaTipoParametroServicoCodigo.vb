@@ -57,9 +57,9 @@ Partial Public Class EscolhaTipoParametroServicoCodigo
             ' Columns are added only while the list is empty, so repeated reads return the same
             ' list without duplicates.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Código", "Cod_comp", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Código", "Cod_comp", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Descr_comp", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descr_comp", 300, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

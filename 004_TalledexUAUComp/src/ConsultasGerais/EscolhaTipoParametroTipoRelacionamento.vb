@@ -58,9 +58,9 @@ Partial Public Class EscolhaTipoParametroTipoRelacionamento
             ' Columns are added only while the list is empty, so repeated reads return one list
             ' with no duplicate columns.
             If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
-                Dim coluna As New ColunaTipoParametro("Código", "Num_rlc", 90, System.Type.GetType("String"))
+                Dim coluna As New ColunaTipoParametro("Código", "Num_rlc", 90, GetType(String))
                 listaColunas.Add(coluna)
-                coluna = New ColunaTipoParametro("Descrição", "Descr_rlc", 300, System.Type.GetType("String"))
+                coluna = New ColunaTipoParametro("Descrição", "Descr_rlc", 300, GetType(String))
                 listaColunas.Add(coluna)
             End If
             Return listaColunas

@@ -68,11 +68,11 @@ Namespace ConsultasGerais
                 ' filled list and add nothing twice.
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
 
-                    Dim coluna = New ColunaTipoParametro("Conta", "Login_usr", 90, Type.GetType("String"))
+                    Dim coluna = New ColunaTipoParametro("Conta", "Login_usr", 90, GetType(String))
 
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Descrição", "Nome_usr", 300, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Descrição", "Nome_usr", 300, GetType(String))
 
                     listaColunas.Add(coluna)
 

@@ -68,21 +68,21 @@ Namespace ConsultasGerais
                 ' four columns twice.
                 If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
 
-                    Dim coluna = New ColunaTipoParametro("Número", "Num_ValResp", 90, Type.GetType("String"))
+                    Dim coluna = New ColunaTipoParametro("Número", "Num_ValResp", 90, GetType(String))
 
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Resposta", "Resp_ValResp", 150, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Resposta", "Resp_ValResp", 150, GetType(String))
 
                     listaColunas.Add(coluna)
 
                     ' The question number and its description sit beside each answer so that
                     ' answers with the same text can be told apart.
-                    coluna = New ColunaTipoParametro("Pergunta", "NumPerg_ValResp", 90, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Pergunta", "NumPerg_ValResp", 90, GetType(String))
 
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Descrição", "Descr_Perg", 150, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Descrição", "Descr_Perg", 150, GetType(String))
 
                     listaColunas.Add(coluna)
 

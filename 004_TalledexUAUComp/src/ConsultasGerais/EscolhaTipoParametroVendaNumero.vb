@@ -77,16 +77,16 @@ Namespace ConsultasGerais
 
                     ' Sale, work and company columns are shown together, but only Num_Ven is
                     ' returned.
-                    Dim coluna = New ColunaTipoParametro("Nº Venda", "Num_Ven", 90, Type.GetType("String"))
+                    Dim coluna = New ColunaTipoParametro("Nº Venda", "Num_Ven", 90, GetType(String))
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Cód. Obra", "Cod_obr", 90, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Cód. Obra", "Cod_obr", 90, GetType(String))
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Cód. Empresa", "Codigo_emp", 90, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Cód. Empresa", "Codigo_emp", 90, GetType(String))
                     listaColunas.Add(coluna)
 
-                    coluna = New ColunaTipoParametro("Descr. Empresa", "Desc_emp", 300, Type.GetType("String"))
+                    coluna = New ColunaTipoParametro("Descr. Empresa", "Desc_emp", 300, GetType(String))
                     listaColunas.Add(coluna)
                 End If
 
