@@ -83,6 +83,8 @@ Namespace Aprovacao.Classes
                         CriarListaAprovacaoPendente = IIf(Not (CriarListaAprovacaoPendente = ""), CriarListaAprovacaoPendente + ",", CriarListaAprovacaoPendente) + ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObrasCaso5, CasoAprovacaoPendente.Caso5)
                     End If
                 End If
+                ' Drops the empty items left by cases that found nothing.
+                CriarListaAprovacaoPendente = String.Join(",", CriarListaAprovacaoPendente.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
 
             Catch ex As Exception
                 Throw
@@ -646,13 +648,15 @@ Namespace Aprovacao.Classes
                                             If listaSolicitacaoUsuario.ContainsKey(faixa) Then
                                                 listaSolicitacaoPlanejamento = listaSolicitacaoUsuario.Item(faixa)
 
+                                                ' A total on a limit shared by two bands comes back once per
+                                                ' band, so the key is set rather than added.
                                                 If tipoCaso = CasoAprovacaoPendente.Caso4 Then
                                                     If listaSolicitacaoPlanejamento.Count > 0 Then
-                                                        listaSolicitacaoAprovacaoPlanejamento.Add(solicitacao, solicitacao)
+                                                        listaSolicitacaoAprovacaoPlanejamento(solicitacao) = solicitacao
                                                     End If
                                                 Else
                                                     If listaSolicitacaoPlanejamento.ContainsKey(ordemAprovacao) Then
-                                                        listaSolicitacaoAprovacaoPlanejamento.Add(solicitacao, solicitacao)
+                                                        listaSolicitacaoAprovacaoPlanejamento(solicitacao) = solicitacao
                                                     End If
                                                 End If
                                             End If
