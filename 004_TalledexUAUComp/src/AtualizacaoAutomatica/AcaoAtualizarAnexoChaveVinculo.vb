@@ -44,21 +44,23 @@ Public Class AcaoAtualizarAnexoChaveVinculo
             ' one rolls back both.
             DeletarAnexoChaveVinculo()
 
-            If AtualizarAnexoChaveVinculo() Then
+            Dim atualizado As Boolean = AtualizarAnexoChaveVinculo()
+            If atualizado Then
                 'Setando a data de atualização das versões:
                 OnExecutandoAcao("Gravando data da última atualização dos anexos chave vínculo.")
                 ' Written only when at least one row was upserted; otherwise the old date stays,
                 ' and the next run queries from the same point.
                 cfgUAU.GravarConfigGerais("UltimaAtualizDados", "AnexoChaveVinculo", Now.Date.ToString, False)
-
+            End If
+            tr.CommitTransaction()
+            If atualizado Then
                 OnAcaoFinalizada(True, " ")
             Else
 
-                ' This path still commits, so deletions made above are kept even though the step
-                ' is reported as failed.
+                ' The commit above also runs on this path, so deletions made above are kept even
+                ' though the step is reported as failed.
                 OnAcaoFinalizada(False, "Nenhum Anexo/Chave/Vínculo atualizado!")
             End If
-            tr.CommitTransaction()
         Catch ex As Exception
             ' Failures are reported through AcaoFinalizada with the exception message rather than
             ' rethrown, unlike the menu step.

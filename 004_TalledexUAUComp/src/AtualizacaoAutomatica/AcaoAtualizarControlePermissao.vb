@@ -66,19 +66,22 @@ Public Class AcaoAtualizarControlePermissao
             ' Only the link fetches decide success and the stored date. If programs or forms
             ' change with no link rows, the date is not written, and they are fetched again next
             ' run.
-            If AtualizarProgramaFormulario() Then
+            Dim atualizado As Boolean = AtualizarProgramaFormulario()
+            If atualizado Then
                 OnExecutandoAcao("Gravando data da última atualização dos controle de permissão. ")
                 ' The date is stored in the current culture's string format, so whatever reads it
                 ' back depends on the same culture.
                 objConfigL.GravarConfigGerais("UltimaAtualizDados", "ControlePermissoes", Now.Date.ToString, False)
-                OnAcaoFinalizada(True, " ")
-            Else
-                OnAcaoFinalizada(False, "Nenhum controle de permissão atualizado. ")
             End If
 
             ' The "nothing updated" branch also commits, because it only means no link rows came
             ' back, while programs and forms may have been written.
             tm.CommitTransaction()
+            If atualizado Then
+                OnAcaoFinalizada(True, " ")
+            Else
+                OnAcaoFinalizada(False, "Nenhum controle de permissão atualizado. ")
+            End If
 
         Catch ex As Exception
             ' Any exception in the three updates undoes all of their writes, and its message is
