@@ -465,6 +465,7 @@ Public Class DtoDadosAprovacaoSimulacaoConf : Inherits DtoAprovacao : Implements
             ' expose CodCargo_ApSC, CodDep_ApSC and NumJusAprov_apSC. An empty array (upper bound
             ' -1) records nothing.
             For index = 0 To InfoAprovacoes.GetUpperBound(0)
+                If contador >= NumeroAprovacaoFaixa Then Exit For
                 Info = New AprovacaoSimulacaoConfInfo
                 With Info
                     .Empresa_apSC = dadosAprovacao.CodigoDaEmpresa
@@ -491,9 +492,8 @@ Public Class DtoDadosAprovacaoSimulacaoConf : Inherits DtoAprovacao : Implements
                     Exit For
                 End If
             Next
-            ' The simulation counts as approved only when this call brought the count to the
-            ' required number.
-            If contador = NumeroAprovacaoFaixa Then
+            ' Approvals already recorded at or above the required number also set the flag.
+            If contador >= NumeroAprovacaoFaixa Then
                 flagSimAprovada = True
             End If
             Resultado.Sucesso = True
