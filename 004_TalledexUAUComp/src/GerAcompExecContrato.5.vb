@@ -272,7 +272,7 @@ ByVal Sequencia_aec As String
                                            WHERE est.Empresa_est = Empresa_aec
                                              AND est.Contrato_est = Contrato_aec
                                              AND est.Item_est = Item_aec
-                                             AND est.Sequencia_est LIKE REPLACE(SUBSTRING(Sequencia_aec, 1,CHARINDEX('.', Sequencia_aec)),'.','')  + '%'
+                                             AND est.Sequencia_est + '.' LIKE SUBSTRING(Sequencia_aec, 1,CHARINDEX('.', Sequencia_aec)) + '%'
                                              AND est.CodItem_est = '{0}')", Replace(codItemPaiEst, "'", "''"))
                 End If
 
