@@ -237,7 +237,7 @@ Partial Public Class GerAprovacaoPlanejamento
 
                 'Adiciona a junção "LeftJoin com a tabela "Pessoas" para associar o nome do responsável pelo produto
                 .Joins.Add("Pessoas", JoinParameter.enumJoinType.LeftJoin)
-                .Joins("Pessoas").Contrato_isap.JoinColumn = "Cod_pes"
+                .Joins("Pessoas").AddJoinCondition(.Joins("PlanProd"), Repositorio.PlanProd.Parameters.CodPes_ppl).JoinColumn = "Cod_pes"
 
 
                 If filtroSolicPL = 1 Then
