@@ -205,8 +205,8 @@ Public Class GerLogUsoSistema
         Dim logUsoSis As LogUsoSistema = New LogUsoSistema
 
         With logUsoSis
-            ' Top limits the number of groups returned. With no ordering, which groups come back
-            ' is not defined.
+            ' Top limits the number of groups returned. They are ordered as the deletion of a sent
+            ' block orders them (AcaoEnviarLogUsoSistema.DeletarLogUsoSistema), so it removes these.
             .Query.Top = qtdeRegistros
             .Query.AddResultColumn(.ColumnNames.Modulo_lus)
             .Query.AddResultColumn(.ColumnNames.Usuario_lus)
@@ -223,6 +223,11 @@ Public Class GerLogUsoSistema
             .Query.AddGroupBy(.ColumnNames.Telarecurso_lus)
             .Query.AddGroupBy(.ColumnNames.Detalhe_lus)
             .Query.AddGroupBy(.ColumnNames.BancoTipoProducao_lus)
+            .Query.AddOrderBy(.ColumnNames.Data_lus)
+            .Query.AddOrderBy(.ColumnNames.Modulo_lus)
+            .Query.AddOrderBy(.ColumnNames.Telarecurso_lus)
+            .Query.AddOrderBy(.ColumnNames.Detalhe_lus)
+            .Query.AddOrderBy(.ColumnNames.Usuario_lus)
             .Query.Load("AND")
         End With
 
