@@ -249,6 +249,7 @@ Partial Public Class GerSimulacao
                 .AppendLine("                    totPreco.cotacao_sim AS Cotacao_sim, SUM(totPreco.TotalMeta) AS TotalMeta ")
                 .AppendLine("              FROM ( SELECT DISTINCT ItensSimulados.Empresa_sim, ItensSimulados.NumSimu_sim, ")
                 .AppendLine("                                     ItensSimulados.cotacao_sim, ")
+                .AppendLine("                                     ItensSimulados.CodIns_Sim, ItensSimulados.CodForn_Sim, ItensSimulados.Condicao_Sim, ")
                 .AppendLine(sbTotalPrecoMeta.ToString)
                 .AppendLine(" INNER JOIN Cotacao ")
                 .AppendLine("        ON Empresa_Sim = Empresa_cot AND ")
@@ -291,7 +292,7 @@ Partial Public Class GerSimulacao
                 ' The first part covers only items flagged to control target price.
                 .AppendLine("WHERE  InsumosGeral.ControlaPrecoMeta_Ins = 1 ")
                 .AppendLine("UNION ")
-                .AppendLine(" SELECT ItensSimulados.Empresa_SIM, ItensSimulados.NumSimu_sim, ItensSimulados.cotacao_sim, ")
+                .AppendLine(" SELECT ItensSimulados.Empresa_SIM, ItensSimulados.NumSimu_sim, ItensSimulados.cotacao_sim, NULL, NULL, NULL, ")
                 .AppendLine("        SUM(Preco_Sim * QtdeSimu_Sim) AS TotalMeta ")
                 .AppendLine(" FROM ItensSimulados ")
                 .AppendLine(" INNER JOIN Cotacao ")
