@@ -268,7 +268,7 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                     // Data is read from columns 1 to 4 only.
                     var numUltimaLinha = 4;
                     var numPrimeiraCol = 2;
-                    var numUltimaLinhaComDados = paginaExcel.Dimension.End.LastRowUsed(paginaExcel, numPrimeiraLinha, numUltimaLinha);
+                    var numUltimaLinhaComDados = paginaExcel.Dimension == null ? 0 : paginaExcel.Dimension.End.LastRowUsed(paginaExcel, numPrimeiraLinha, numUltimaLinha);
                     if (numUltimaLinhaComDados >= 2)
                     {
                         // The argument order puts 2 in the row slot and 1 in the column slot.
@@ -469,7 +469,7 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                     var numPrimeiraLinha = 1;
                     var numUltimaLinha = 4;
                     var numPrimeiraCol = 2;
-                    var numUltimaLinhaComDados = paginaExcel.Dimension.End.LastRowUsed(paginaExcel, numPrimeiraLinha, numUltimaLinha);
+                    var numUltimaLinhaComDados = paginaExcel.Dimension == null ? 0 : paginaExcel.Dimension.End.LastRowUsed(paginaExcel, numPrimeiraLinha, numUltimaLinha);
                     if (numUltimaLinhaComDados >= 2)
                     {
                         // As in the cumulative import, reading starts at row 2 and covers columns
