@@ -122,6 +122,25 @@ namespace Backend.Tests
                 Assert.Equal("1.01", c.Get<VendaImposto>(new { Empresa_vimp = (short)1, Obra_vimp = "OB01", NumVend_vimp = 29001, CodDescCon_vimp = "ISS" }).CAP_vimp);
             }
         }
+        [Fact]
+        public void AScheduleRowIsUpdatedAndDeletedByItsWholeKeyLeavingTheOtherRowsOfTheCompany()
+        {
+            using (var c = _db.Open())
+            {
+                var marco = new PlanilhaCronograma { Empresa_plm = 29011, Obra_plm = "PC01", NumOrca_plm = 1, Serv_plm = "S1", Item_plm = "01.01", Periodo_plm = new DateTime(2024, 3, 1), Qtde_plm = 10 };
+                var abril = new PlanilhaCronograma { Empresa_plm = 29011, Obra_plm = "PC01", NumOrca_plm = 1, Serv_plm = "S1", Item_plm = "01.01", Periodo_plm = new DateTime(2024, 4, 1), Qtde_plm = 20 };
+                c.Insert(marco);
+                c.Insert(abril);
+
+                abril.Qtde_plm = 25;
+                Assert.Equal(1, c.Update(abril));
+                Assert.Equal(1, c.Delete(marco));
+
+                var restante = Assert.Single(c.GetAll<PlanilhaCronograma>().Where(p => p.Empresa_plm == 29011));
+                Assert.Equal(new DateTime(2024, 4, 1), restante.Periodo_plm);
+                Assert.Equal(25d, restante.Qtde_plm);
+            }
+        }
     }
 
     /// <summary>The tables of the data layer tests, created once on the stand-in.</summary>
@@ -149,6 +168,8 @@ namespace Backend.Tests
                 "CREATE TABLE [VendaImposto] ([Empresa_vimp] SMALLINT NOT NULL, [Obra_vimp] VARCHAR(5) NOT NULL, [NumVend_vimp] INT NOT NULL, [CodDescCon_vimp] VARCHAR(5) NOT NULL,\n" +
                 "  [CAP_vimp] VARCHAR(30) NULL, [ValBase_vimp] NUMERIC(18,6) NULL, [PorcImposto_vimp] NUMERIC(18,6) NULL, [ValImposto_vimp] NUMERIC(18,6) NULL,\n" +
                 "  [HistLanc_vimp] VARCHAR(500) NULL, PRIMARY KEY ([CodDescCon_vimp], [Empresa_vimp], [NumVend_vimp], [Obra_vimp]))\n" +
+                "CREATE TABLE [PlanilhaCronograma] ([Empresa_plm] SMALLINT NOT NULL, [Obra_plm] VARCHAR(5) NOT NULL, [NumOrca_plm] INT NOT NULL, [Serv_plm] VARCHAR(25) NOT NULL,\n" +
+                "  [Item_plm] VARCHAR(25) NOT NULL, [Periodo_plm] DATETIME NOT NULL, [Qtde_plm] FLOAT NULL, PRIMARY KEY ([Empresa_plm], [Obra_plm], [NumOrca_plm], [Serv_plm], [Item_plm], [Periodo_plm]))\n" +
                 "INSERT INTO Parcelas (Tipo_par, Descricao_par, AtInat_par) VALUES ('E', 'Entrada', 1)", c))
                 cmd.ExecuteNonQuery();
             _created = true;

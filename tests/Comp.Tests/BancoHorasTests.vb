@@ -38,4 +38,18 @@ Public Class BancoHorasTests
         Assert.False(lancamentos.EOF)
         Assert.Equal("66100 2", $"{lancamentos.Fields("CodPes_CapRH").Value} {CDbl(lancamentos.Fields("Horaslancadas").Value)}")
     End Sub
+
+    ' Closing months given as "3,x" (FecharMesBancoHoras.GravarMesesFechamentoBancoHoras): the bad item is refused
+    ' before anything is written, so the months already stored for the bank (1 and 6) stay and 3 is not added.
+    <Fact>
+    Public Sub MesesDeFechamentoComItemInvalidoMantemOsMesesGravados()
+        _banco.Executar("INSERT INTO BancoHoraFechamento (Numbh_bchf, MesFechamento_bchf) VALUES (66200, 1)")
+        _banco.Executar("INSERT INTO BancoHoraFechamento (Numbh_bchf, MesFechamento_bchf) VALUES (66200, 6)")
+        Dim fechamento As New Talledex.UAU.Comp.FecharMesBancoHoras With {.codBancoHoras = 66200}
+
+        Assert.ThrowsAny(Of Exception)(Sub() fechamento.GravarMesesFechamentoBancoHoras("3,x"))
+
+        Assert.Equal(2, CInt(_banco.Consultar("SELECT COUNT(*) FROM BancoHoraFechamento WHERE Numbh_bchf = 66200")))
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM BancoHoraFechamento WHERE Numbh_bchf = 66200 AND MesFechamento_bchf = 3")))
+    End Sub
 End Class

@@ -37,4 +37,18 @@ Public Class BoletosTests
 
         Assert.Contains("Falha - Empresa: Empresa 46100", resumo)
     End Sub
+
+    ''' <summary>
+    ''' DTOBoletoEnvioBradesco.nuCPFCNPJCompleto: an 11-digit CPF is split into its 9 base digits, the branch "0000"
+    ''' and its 2 check digits; a 14-digit CNPJ still splits 8 + 4 + 2.
+    ''' </summary>
+    <Fact>
+    Public Sub CpfCompletoDoBoletoBradescoSeparaNoveDigitosEOsDoisDeControle()
+        Dim boleto As New Talledex.UAU.Comp.DTOs.DTOBoletoEnvioBradesco()
+        boleto.nuCPFCNPJCompleto = "12345678909"
+        Assert.Equal("123456789 0000 09", String.Join(" ", boleto.nuCPFCNPJ, boleto.filialCPFCNPJ, boleto.ctrlCPFCNPJ))
+
+        boleto.nuCPFCNPJCompleto = "12345678000195"
+        Assert.Equal("12345678 0001 95", String.Join(" ", boleto.nuCPFCNPJ, boleto.filialCPFCNPJ, boleto.ctrlCPFCNPJ))
+    End Sub
 End Class

@@ -93,4 +93,21 @@ Public Class PropostasTests
         Assert.Equal("O valor da retenção não poderá ser maior que o valor da 1ª parcela.",
                      New Talledex.UAU.Comp.GerPropostaVenda().ValidarDadosPropostaItens(itens, proposta, retencao, retencaoParcelas, parcelas, Nothing, "ana"))
     End Sub
+
+    ''' <summary>
+    ''' The instalment types a commission's calculation form ignores (CalculoDeducaoComissaoDetalhado.RetornaTipoParelasProposta,
+    ''' read by every deduction check of a proposal's commission) come back joined by ";": a form ignoring "E61" and
+    ''' "C61" gives both.
+    ''' </summary>
+    <Fact>
+    Public Sub TiposDeParcelaIgnoradosPelaComissaoSaoLidos()
+        _banco.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('E61', 'Entrada'), ('C61', 'Chaves')")
+        _banco.Executar("SET IDENTITY_INSERT ComissaoFormasCalculo ON; INSERT INTO ComissaoFormasCalculo (Num_cfc, Descr_cfc) VALUES (61001, 'Forma 61001'); SET IDENTITY_INSERT ComissaoFormasCalculo OFF")
+        _banco.Executar("SET IDENTITY_INSERT Comissao ON; INSERT INTO Comissao (Num_com, Descr_com, NumCfc_com) VALUES (61001, 'Comissao 61001', 61001); SET IDENTITY_INSERT Comissao OFF")
+        _banco.Executar("INSERT INTO ComissaoParcelasDesconsiderar (NumCfc_cpd, TipoPar_cpd) VALUES (61001, 'E61'), (61001, 'C61')")
+
+        Dim tipos As String = New Talledex.UAU.Comp.CalculoDeducaoComissaoDetalhado().RetornaTipoParelasProposta(61001)
+
+        Assert.Equal({"C61", "E61"}, tipos.Split(";"c).OrderBy(Function(t) t))
+    End Sub
 End Class
