@@ -262,7 +262,7 @@ Public Class FormatarUtil
                 ' For Nullable(Of Boolean), numbers other than 0 and 1 are rejected and value is
                 ' left untouched.
                 If Nullable.GetUnderlyingType(campo.FieldType) Is GetType(Boolean) AndAlso
-                    IsNumeric(value) AndAlso
+                    Not TypeOf value Is Boolean AndAlso IsNumeric(value) AndAlso
                     Not {0, 1}.Contains(CInt(value)) Then
                     Return False
                 End If
