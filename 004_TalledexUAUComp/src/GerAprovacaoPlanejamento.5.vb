@@ -234,7 +234,7 @@ Partial Public Class GerAprovacaoPlanejamento
                 .AddResultColumn("Prod_isap")
                 .AddResultColumn("COALESCE(Descricao_ppl, 'INDIRETO')", "Descricao_ppl")
                 .AddResultColumn("Contrato_isap")
-                .AddResultColumn("COALESCE((SELECT pc.Nome_pes FROM Pessoas pc WHERE pc.Cod_pes = CodPes_ppl), 'INDIRETO')", "Nome_pes")
+                .AddResultColumn("COALESCE(Nome_pes, 'INDIRETO')", "Nome_pes")
                 .AddResultColumn("Comp_isap")
                 .AddResultColumn("Descr_plt")
                 .AddResultColumn("NumSap_isap")
@@ -271,7 +271,7 @@ Partial Public Class GerAprovacaoPlanejamento
                 .Joins("InsumosGeral").Ins_isap.JoinColumn = "Cod_ins"
 
                 .Joins.Add("Pessoas", JoinParameter.enumJoinType.LeftJoin)
-                .Joins("Pessoas").Contrato_isap.JoinColumn = "Cod_pes"
+                .Joins("Pessoas").AddJoinCondition(.Joins("PlanProd"), Repositorio.PlanProd.Parameters.CodPes_ppl).JoinColumn = "Cod_pes"
             End With
 
             ' Rows must match the empresa, the obra and the request number.
