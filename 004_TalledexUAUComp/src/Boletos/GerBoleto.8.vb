@@ -134,7 +134,7 @@ Partial Public Class GerBoleto
                 sConteudo = rst("TipoCobrancaCbc_pcb").Value & ""
             End If
 
-            If (Not String.IsNullOrEmpty(carteira) Or Not String.IsNullOrEmpty(sConteudo)) AndAlso Not String.IsNullOrEmpty(sConteudo) Then
+            If Not String.IsNullOrEmpty(sConteudo) Then
                 ' Byte.Parse throws unless sConteudo holds a whole number from 0 to 255.
                 cobrancaCarteira = cobrCarteira.ConsultarCobrancaCarteiraPorChave(banco, Byte.Parse(sConteudo), carteira)
             End If
