@@ -55,8 +55,7 @@ Public Class CalculoPlanoSaude
 #End Region
 
 #Region "Campos"
-    Private _Rubricas As Dictionary(Of Integer, Boolean) = New Dictionary(Of Integer, Boolean)
-    Private _RubricasAtivas As Dictionary(Of String, Boolean) = New Dictionary(Of String, Boolean)
+    Private _Rubricas As Dictionary(Of String, Boolean) = New Dictionary(Of String, Boolean)
     Private _RelatorioErros As Dictionary(Of Integer, List(Of ErroFuncionario)) = New Dictionary(Of Integer, List(Of ErroFuncionario))
     Private _Empresa As Integer
     Private _Obra As String
@@ -596,11 +595,11 @@ Public Class CalculoPlanoSaude
             ' Results are cached per instance by rubric code, _Empresa and funcionario, apart
             ' from ProvDescAtivoEmpresa.
             Dim chave As String = String.Format("F|{0}|{1}|{2}", codigoRubrica, _Empresa, funcionario)
-            If Not _RubricasAtivas.ContainsKey(chave) Then
+            If Not _Rubricas.ContainsKey(chave) Then
                 Dim ativa = provDesc.ExisteProvDescAtivo(codigoRubrica, _Empresa, funcionario)
-                _RubricasAtivas.Add(chave, CBool(ativa))
+                _Rubricas.Add(chave, CBool(ativa))
             End If
-            Return _RubricasAtivas(chave)
+            Return _Rubricas(chave)
         Catch ex As Exception
             Throw
         End Try
@@ -703,11 +702,11 @@ Public Class CalculoPlanoSaude
             ' Results are cached per instance by rubric code and _Empresa, apart from
             ' ProvDescAtivo.
             Dim chave As String = String.Format("E|{0}|{1}", codigoRubrica, _Empresa)
-            If Not _RubricasAtivas.ContainsKey(chave) Then
+            If Not _Rubricas.ContainsKey(chave) Then
                 Dim ativa = provDesc.ExisteProvDescAtivoEmpresa(codigoRubrica, _Empresa)
-                _RubricasAtivas.Add(chave, CBool(ativa))
+                _Rubricas.Add(chave, CBool(ativa))
             End If
-            Return _RubricasAtivas(chave)
+            Return _Rubricas(chave)
         Catch ex As Exception
             Throw
         End Try
