@@ -36,7 +36,7 @@ namespace Talledex.UAU.Dal.Entity.Models
         /// All five fields are hashed, so two links to the same Cap_vcc with different Id or audit
         /// data are not equal.
         /// </summary>
-        public override int GetHashCode() => Talledex.UAU.Helpers.Estruturas.HashCode.Start
+        public override int GetHashCode() => HashCode.Start
             .Hash(Id_vcc)
             .Hash(Idvc_vcc)
             .Hash(Cap_vcc)
