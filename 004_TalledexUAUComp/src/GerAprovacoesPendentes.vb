@@ -67,6 +67,7 @@ Public Class GerAprovacoesPendentes
         Try
             Dim stringDocs As String = String.Empty
             Dim gerObras As New GerObras()
+            casosDeAprovacaoValue.Clear()
             'Verifica se tipo de processo for Atribuição de certificados a lista de certificados, não faz a consulta na estrutura
             If tipoAprovacaoValue = 3 Then
                 ClassificarCasos()
@@ -90,8 +91,8 @@ Public Class GerAprovacoesPendentes
             End If
 
 
-            ' casosDeAprovacaoValue is never cleared, so a second call on the same instance
-            ' throws on the duplicate case keys; use one instance per query.
+            ' casosDeAprovacaoValue is cleared at the start of each call, so the same instance
+            ' can be queried again.
             If casosDeAprovacaoValue.Count > 0 Then
 
                 'busca a classe que está na estrutura completa e pega as referencia
@@ -219,9 +220,8 @@ Public Class GerAprovacoesPendentes
             End If
 
             If listaEmpresasValue <> "" Then
-                ' Caso1 keys are the trimmed list entries, while row keys are built as empresa
-                ' & "|" & obra, so a pair leaves Caso1 only when its listed text is exactly
-                ' that string, e.g. "1|10".
+                ' Caso1 keys are the list entries with each side of the "|" trimmed, matching
+                ' the row keys built as empresa & "|" & obra, e.g. "1 | 10" gives "1|10".
                 Dim vetEmpresas() As String = listaEmpresasObrasValue.Split(",")
                 If vetEmpresas.Length > 0 Then
                     casosDeAprovacaoValue.Add(CasoAprovacaoPendente.Caso1, caso1)
@@ -237,13 +237,13 @@ Public Class GerAprovacoesPendentes
                 ' matching row are moved out below.
                 For Each empresa As String In vetEmpresas
                     estruturaAprovEmpresa = New EstruturaAprovEmpresa()
-                    estruturaAprovEmpresa.CodigoEmpresaObra = Trim(empresa)
+                    estruturaAprovEmpresa.CodigoEmpresaObra = String.Join("|", Array.ConvertAll(empresa.Split("|"c), Function(parte As String) Trim(parte)))
 
                     caso1.Add(estruturaAprovEmpresa.CodigoEmpresaObra, estruturaAprovEmpresa)
                 Next
 
                 aprovEmpresa = New AprovEmpresa()
-                aprovEmpresa = ConsultarEstruturaAprovacaoEmpObra(ListaEmpresasObras)
+                aprovEmpresa = ConsultarEstruturaAprovacaoEmpObra(String.Join(",", New ArrayList(caso1.Keys).ToArray()))
 
 
                 'Adiciona dados na hash table
