@@ -205,10 +205,10 @@ Public Class GerAso
         Try
             With sql
                 .Append(RetornarBaseConsultaAsoComDadosFuncionarioMedicoEmpresaObra(empObra, False, True, True, True))
-                ' Without this flag no employee filter is applied. The query then returns every
+                ' Without this flag an empty list applies no employee filter. The query then returns every
                 ' ASO of the selected companies/projects, or of all of them when empObra is empty.
-                If utilizarNumCapMesmoVazio Then
-                    Dim listaNumCapRH As String = MontarListaNumerosSql(numCapRH)
+                Dim listaNumCapRH As String = MontarListaNumerosSql(numCapRH)
+                If utilizarNumCapMesmoVazio OrElse Not String.IsNullOrEmpty(listaNumCapRH) Then
                     ' An empty list is replaced by 0 so that the IN clause is never empty.
                     .AppendLine(String.Format("WHERE NumCapRH_Aso IN ({0})", If(String.IsNullOrEmpty(listaNumCapRH), "0", listaNumCapRH)))
                 End If
@@ -852,7 +852,8 @@ Public Class GerAso
         sql.Append(RetornarBaseConsultaAsoComDadosFuncionarioMedicoEmpresaObra(String.Empty, True, True, True, True))
         sql.AppendLine(String.Format(" WHERE  Empresa_CapRH = {0}", codigoEmpresa))
         ' The whole calendar month of dataMesReferencia is covered; BETWEEN includes both ends.
-        sql.AppendLine(String.Format(" AND    NumCapRH_Aso IN ({0})", MontarListaNumerosSql(numCapSeparadasPorVirugula)))
+        Dim listaNumCap As String = MontarListaNumerosSql(numCapSeparadasPorVirugula)
+        sql.AppendLine(String.Format(" AND    NumCapRH_Aso IN ({0})", If(String.IsNullOrEmpty(listaNumCap), "0", listaNumCap)))
         sql.AppendLine(String.Format(" AND    DataEmissao_Aso BETWEEN {0} AND {1}", MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, dataMesReferencia), False), MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, dataMesReferencia), False)))
 
         Return sql.ToString
