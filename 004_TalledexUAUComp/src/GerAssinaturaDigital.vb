@@ -146,13 +146,19 @@ Public Class GerAssinaturaDigital
             Dim numEnvelope As Integer
             Dim NumExterno As String = ""
             Dim statusEnvelope As Integer
+            Dim listaNumExterno As New System.Collections.Generic.List(Of String)
+            Dim todosPendentes As Boolean = True
             If Not RSMaster Is Nothing AndAlso Not RSMaster.EOF Then
-                ' Only the first row is read, so with several matching links the status of the
-                ' first envelope alone decides cancellation. The DELETE below removes every
-                ' matching row.
-                numEnvelope = CInt(RSMaster.Fields("NumEnv").Value)
-                NumExterno = CStr(RSMaster.Fields("NumExterno_env").Value)
-                statusEnvelope = CInt(RSMaster.Fields("Status_env").Value)
+                ' Every matching row is read, so the status of each linked envelope decides
+                ' cancellation. The DELETE below removes every matching row.
+                Do While Not RSMaster.EOF
+                    numEnvelope = CInt(RSMaster.Fields("NumEnv").Value)
+                    NumExterno = CStr(RSMaster.Fields("NumExterno_env").Value)
+                    statusEnvelope = CInt(RSMaster.Fields("Status_env").Value)
+                    If Not listaNumExterno.Contains(NumExterno) Then listaNumExterno.Add(NumExterno)
+                    If statusEnvelope <> 5 Then todosPendentes = False
+                    RSMaster.MoveNext()
+                Loop
             Else
                 ' No link found means nothing to delete. False is returned and
                 ' strMensagemRetorno is left unchanged.
@@ -175,13 +181,15 @@ Public Class GerAssinaturaDigital
             ' A missing row leaves cancellation off. A present value must convert to Boolean,
             ' or CBool raises an error.
             If Not RSMaster Is Nothing AndAlso Not RSMaster.EOF AndAlso CBool(RSMaster.Fields("ValorConfig_ioa").Value) Then
-                ' Only an envelope in status 5 (pending) is cancelled. Any other status stops
-                ' here with a message, before the DELETE, so the link stays in place.
-                If (statusEnvelope = 5) Then
+                ' Envelopes are cancelled only when all are in status 5 (pending). Any other
+                ' status stops here with a message, before the DELETE, so the links stay in place.
+                If (todosPendentes) Then
                     ' The envelope is cancelled at the signing service before the link row is
                     ' deleted. If this call throws, the exception propagates and the link is
                     ' kept.
-                    envelopesSenior.CancelandoEnvelope(NumExterno, "Cancelamento automático, após exclusão do vínculo.")
+                    For Each numExternoEnvelope As String In listaNumExterno
+                        envelopesSenior.CancelandoEnvelope(numExternoEnvelope, "Cancelamento automático, após exclusão do vínculo.")
+                    Next
                     strComplementoDescricao = ", e o envelope foi cancelado."
                 Else
                     strMensagemRetorno = "Não foi possível cancelar o envelope, pois ele não está no status 5 - Pendente. "
