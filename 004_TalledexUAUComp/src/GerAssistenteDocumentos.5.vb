@@ -181,7 +181,7 @@ Partial Public Class GerAssistenteDocumentos
                 .Query.AddResultColumn("NumProd_psc", "Numero")
                 .Query.AddResultColumn("Descricao_psc", "Descricao")
                 .Query.AddResultColumn("Unidade_psc", "Unidade")
-                .Query.AddResultColumn("Item_Itv", "Quantidade")
+                .Query.AddResultColumn("Qtde_Itv", "Quantidade")
 
                 .Joins.Add("ItensVenda", JoinParameter.enumJoinType.Inner)
                 .Joins("ItensVenda").NumProd_psc.JoinColumn = "Produto_Itv"
