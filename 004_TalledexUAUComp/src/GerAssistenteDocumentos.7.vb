@@ -185,6 +185,7 @@ Partial Public Class GerAssistenteDocumentos
             ' numVenda is matched against the proposal number of PropostaVenda.
             propostaVenda.Where.NumProp_pven.Value = numVenda
 
+            propostaVenda.Query.AddGroupBy(PropostaComissao.ColumnNames.Num_pcs)
             propostaVenda.Query.AddGroupBy(PropostaComissao.ColumnNames.TipoPgto_pcs)
             propostaVenda.Query.AddGroupBy(PropostaComissao.ColumnNames.ValComissao_pcs)
             propostaVenda.Query.AddGroupBy(Pessoas.ColumnNames.Nome_pes)
