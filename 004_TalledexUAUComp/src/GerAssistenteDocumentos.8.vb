@@ -84,7 +84,7 @@ Partial Public Class GerAssistenteDocumentos
                    If (Val(rst2.Fields("Tipo_Cven").Value) = 0 Or Val(rst2.Fields("Tipo_Cven").Value) = 1 Or Val(rst2.Fields("Tipo_Cven").Value) = 2) And Val(rst2.Fields("tipo_pes").Value) = TipoPes.Fisica Then
 
                        'MT-443
-                       rst = obj.ConsultarClienteProp(numProposta, TipoPes.Fisica, TipoCliente.Titular).DefaultView
+                       rst = obj.ConsultarClienteProp(numProposta, TipoPes.Fisica, CType(CInt(Val(rst2.Fields("Tipo_Cven").Value)), TipoCliente)).DefaultView
 
                        Do Until rst.EOF
 
