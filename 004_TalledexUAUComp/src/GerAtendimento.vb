@@ -279,7 +279,7 @@ Public Class GerAtendimento
                     If Not String.IsNullOrEmpty(emailResponsavel) Then
                         emailMensagem.AddDestinatario(emailResponsavel)
                         emailMensagem.ConteudoEmHtml = True
-                        emailMensagem.Conteudo = mensagem.ToString()
+                        emailMensagem.Conteudo = mensagem.ToString().Replace(Environment.NewLine, "<br>")
 
                         geradorMailExterno.EnviarEmailExterno(emailMensagem,
                                                               EmailSmtpServidor.TipoContaEmail.Usuario,
@@ -1619,13 +1619,13 @@ Public Class GerAtendimento
                     ' processes. For example, two processes with 3 and 4 installments give 7.
                     .Query.Load("AND")
 
-                    ' Each group is one ticket-and-installment pair of the listed processes.
-                    ' Because of the LEFT JOIN, an installment with no link forms a group with a
-                    ' NULL ticket and a count of 0. A group is returned when its count differs
+                    ' Each group is one ticket of the listed processes, counted over its linked
+                    ' installments. Because of the LEFT JOIN, installments with no link form a group
+                    ' with a NULL ticket and a count of 0. A group is returned when its count differs
                     ' from the number of installment rows loaded into ParcProc.
                     strSql.AppendFormat("SELECT *
   FROM (  
-         SELECT numAtd_app,  Parc_Proc.NumParc_Proc, COUNT(numAtd_app) qtdAtendProcesso
+         SELECT numAtd_app, COUNT(numAtd_app) qtdAtendProcesso
            FROM Parc_Proc  LEFT JOIN AtendimentoParcProc 
              ON AtendimentoParcProc.EmpresaParcProc_app = parc_proc.Empresa_proc
             AND AtendimentoParcProc.ObraParcProc_app = parc_proc.Obra_Proc 
@@ -1634,7 +1634,7 @@ Public Class GerAtendimento
           WHERE Empresa_proc = " & codEmpresa & "
             AND Obra_Proc = '" & Replace(codObra, "'", "''") & "'
             AND Num_Proc IN (" & numProc & ")
-            GROUP BY numAtd_app,  NumParc_Proc) TAB
+            GROUP BY numAtd_app) TAB
   WHERE qtdAtendProcesso <> " & ParcProc.RowCount)
 
                 End With
