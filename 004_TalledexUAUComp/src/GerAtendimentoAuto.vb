@@ -58,7 +58,11 @@ Imports Talledex.UAU.Repositorio.MetodosGerais
                 ' 0.
                 If dadosComp.CodPes = "" Then
                     If dadosComp.Emp <> 0 And dadosComp.Obra <> "" And dadosComp.Ven <> "" Then
-                        dadosComp.CodPes = ConsultaCodigoPessoa(dadosComp.Emp, dadosComp.Obra, dadosComp.Ven)
+                        Dim codPesVenda As Integer = ConsultaCodigoPessoa(dadosComp.Emp, dadosComp.Obra, dadosComp.Ven)
+                        If codPesVenda = 0 Then
+                            Exit Function
+                        End If
+                        dadosComp.CodPes = codPesVenda
                     Else
                         Exit Function
                     End If
@@ -377,6 +381,9 @@ Imports Talledex.UAU.Repositorio.MetodosGerais
             sql &= "And NumProp_pven  = " & vendaSql & vbNewLine
 
             rs = vendas.LoadSqlRecordset(sql, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
+            If rs.EOF Then
+                Return 0
+            End If
             ' Only the first row is read.
             Return rs.Fields("cliente_ven").Value
         Catch ex As Exception
