@@ -311,7 +311,7 @@ Public Class GerAvisoPrevio
                 .Query.AddResultExpression("MotivoCancelamento.Descricao_tces", "DescCancelamento")
 
                 .Query.AddResultExpression("Codigo_Tres +' - '+ Descricao_Tres", "TipoResc")
-                .Query.AddResultExpression("NumCapRH_AvPr +' - '+ NumSeq_AvPr", "ChaveAviso")
+                .Query.AddResultExpression("CAST(NumCapRH_AvPr AS VARCHAR(20)) +' - '+ CAST(NumSeq_AvPr AS VARCHAR(20))", "ChaveAviso")
             End With
         Catch ex As Exception
             Throw ex
