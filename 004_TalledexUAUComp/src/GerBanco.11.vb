@@ -18,10 +18,10 @@ Partial Public Class GerBanco
         '************************************************************
         Dim strTexto As String = ""
 
-        ' The two settled codes are compared without Trim. A padded value such as " 00" skips this
-        ' branch. The Select below has no case for it, so it ends with the "not found" text.
-        If strErro = "00" Or strErro = "03" Then
-            If strErro = "00" Then
+        ' The two settled codes are compared after Trim. A padded value such as " 00" still takes
+        ' this branch.
+        If Trim(strErro) = "00" Or Trim(strErro) = "03" Then
+            If Trim(strErro) = "00" Then
                 'Crédito ou Débito Efetivado
                 strTexto = "00 - Crédito ou Débito Efetivado"
             Else
@@ -30,8 +30,8 @@ Partial Public Class GerBanco
             End If
         Else
 
-            ' Trim removes spaces around the code, so "AA " still matches "AA". The untrimmed
-            ' value is only used in the comparison above.
+            ' Trim removes spaces around the code, so "AA " still matches "AA". The comparison
+            ' above trims the value as well.
             Select Case Trim(strErro)
                 Case "01"
                     strTexto = "01 - Insuficiência de Fundos - Débito Não Efetuado"
@@ -169,7 +169,7 @@ Partial Public Class GerBanco
                     strTexto = "YE - Complemento de Ocorrência Inválido"
                 Case "YF"
                     strTexto = "YF - Alegação já Informada"
-                ' Unknown codes, including 00 or 03 with spaces around them, end here.
+                ' Unknown codes end here.
                 Case Else
                     ' The trimmed input is echoed so staff can see the unmapped code, e.g. "ZZ "
                     ' gives "ZZ - Ocorrência não encontrada". Trim turns Nothing into an empty
