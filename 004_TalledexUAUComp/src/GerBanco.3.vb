@@ -103,8 +103,8 @@ WHERE  CodPessoa_dbp = {0}
             Return True
         Catch ex As Exception
 
-            ' Any error ends up as False instead of being raised to the caller.
-            Return False
+            ' Any error is raised to the caller.
+            Throw
         End Try
     End Function
 End Class
