@@ -182,7 +182,7 @@ Partial Public Class GerBanco
                 Case "HF"
                     strRetorno &= "HF - Conta corrente da empresa com saldo insuficiente"
                 Case "HG"
-                    strRetorno &= "HG - Lote de serviço inválido"
+                    strRetorno &= "HG - Lote de serviço fora de sequência"
                 Case "HH"
                     strRetorno &= "HH - Lote de serviço inválido"
                 Case "HI"
