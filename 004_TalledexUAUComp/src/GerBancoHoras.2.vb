@@ -245,7 +245,7 @@ Partial Public Class GerBancoHoras
                 .AppendLine(" WHERE Funcionario_CapRH = 1 ")
 
                 If bancoHoras <> "" Then
-                    .AppendLine(String.Format(" AND BancoHora_CapRH = {0} ", ListaNumerica(bancoHoras)))
+                    .AppendLine(String.Format(" AND Codigo_bch IN ({0}) ", ListaNumerica(bancoHoras)))
                 End If
                 If funcionarios <> "" Then
                     .AppendLine(String.Format(" AND Num_CapRH IN ({0}) ", ListaNumerica(funcionarios)))
@@ -377,7 +377,8 @@ Partial Public Class GerBancoHoras
                           SELECT crh.NumSeq_CapRhBH, cr.Num_CapRH, cr.CodPes_CapRH
                           FROM CapacitacaoRH AS cr
                           INNER JOIN CapRHBancoHoras AS crh ON crh.NumCapRh_CapRhBH = cr.Num_CapRH
-                          INNER JOIN BancoHoras AS bh ON bh.Codigo_bch = crh.NumBhs_CapRhBH
+                          INNER JOIN BancoHoraSindicato AS bhs ON bhs.Num_bhs = crh.NumBhs_CapRhBH
+                          INNER JOIN BancoHoras AS bh ON bh.Codigo_bch = bhs.CodBch_bhs
                           WHERE cr.Empresa_CapRH = {0}
                        ", empresa))
 
