@@ -199,7 +199,7 @@ Partial Public Class GerBancoHoras
             ' Valid text has a colon and is numeric once every "-" and ":" is removed. The part
             ' after the first colon must be exactly two digits below 60. "08:30" and "-1:05" pass;
             ' "8:5" and "8:75" do not.
-            If IsNumeric(horasRetirandoPontuacao) AndAlso horasSemSinal.Contains(":") AndAlso (CDbl(Split(horasSemSinal, ":")(1)) < 60 And Split(horasSemSinal, ":")(1).Length = 2) Then
+            If IsNumeric(horasRetirandoPontuacao) AndAlso horasSemSinal.Contains(":") AndAlso (Split(horasSemSinal, ":")(1).Length = 2 AndAlso CDbl(Split(horasSemSinal, ":")(1)) < 60) Then
                 valido = True
             End If
 
