@@ -42,11 +42,11 @@ Partial Public Class GerBancoHoras
                         Return repBancoHoraSindicato.DefaultView.Fields.Item("Num_bhs").Value
                     End If
                 ElseIf mesFolha >= repBancoHoraSindicato.DataInicio_bhs AndAlso mesFolha <= repBancoHoraSindicato.DataTermino_bhs Then
-                    ' With verificandoEncerramento set, a bank whose end date equals mesFolha
-                    ' counts as not in force and 0 is returned.
+                    ' With verificandoEncerramento set, a bank whose end date falls in the month
+                    ' of mesFolha counts as not in force and 0 is returned.
                     ' VerificaSeBancoHoraSindEncerraNoMes relies on this.
                     If verificandoEncerramento Then
-                        If mesFolha = repBancoHoraSindicato.DataTermino_bhs Then
+                        If mesFolha.Year = repBancoHoraSindicato.DataTermino_bhs.Year AndAlso mesFolha.Month = repBancoHoraSindicato.DataTermino_bhs.Month Then
                             'Se verificando encerramento nao retornar benco de horas
                             Return 0
                         End If
@@ -283,7 +283,7 @@ Partial Public Class GerBancoHoras
     Public Function VerificaSeBancoHoraSindEncerraNoMes(numCapRH As Integer, mesFolha As Date) As Boolean
 
         Try
-            ' True when the bank ends exactly on mesFolha. It is also True when no bank is found,
+            ' True when the bank ends in the month of mesFolha. It is also True when no bank is found,
             ' or when mesFolha falls outside the period of the bank started last by it.
             Return ObtenhaCodigoBancoDeHorasSindicatoVigente(numCapRH, mesFolha, True) = 0
         Catch ex As Exception
@@ -430,7 +430,8 @@ Partial Public Class GerBancoHoras
                               INNER JOIN Sindicato
                                       ON CodSind_bhs = CodPes_Sind
                               INNER JOIN CapacitacaoRH
-                                      ON CodPesSind_CapRh = CodPes_Sind")
+                                      ON CodPesSind_CapRh = CodPes_Sind
+                                     AND CodEmp_bhs = Empresa_CapRH")
 
                 .AppendLine(String.Format("     WHERE Num_caprh = {0} ", numCapRH))
             End With
