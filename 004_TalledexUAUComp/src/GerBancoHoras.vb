@@ -391,7 +391,7 @@ Partial Public Class GerBancoHoras
             End If
 
             If (encerrado AndAlso dataFinal <> "" AndAlso Not String.IsNullOrEmpty(dataFinal)) Then
-                sql.Append(String.Format(" {0} (TerminoVigencia_bch <= '{1}') ", IIf(vigente, "OR", "AND"), Date.Parse(dataFinal).ToString("MM/dd/yyyy")))
+                sql.Append(String.Format(" {0} (TerminoVigencia_bch <= '{1}') ", IIf(vigente AndAlso Not String.IsNullOrEmpty(dataInicio), "OR", "AND"), Date.Parse(dataFinal).ToString("MM/dd/yyyy")))
             End If
             obj.loadDefaultView(sql.ToString)
             Return obj
