@@ -1042,7 +1042,7 @@ Public Class GerBoletoManutencao
                 strSQL.Append(", BoletoConfirmado.OrigemBoleto_bol")
                 strSQL.Append(", BoletoConfirmado.Ididc_bol")
                 If ApenasBoletosExpirados Then
-                    strSQL.Append(", ISNULL(PropostaParcela.Origem_ppar, PropostaRecebAuto.NumParcGerPpar_rea) AS Origem_Prc, ")
+                    strSQL.Append(", ISNULL(PropostaParcela.Origem_ppar, PropostaRecebAutoConfirmado.NumParcGerPpar_rea) AS Origem_Prc, ")
                     strSQL.Append(" ISNULL(PropostaParcela.TotParc_ppar, 1) AS TotParc_Prc, ")
                     strSQL.Append(" ISNULL(PropostaParcela.NumParcGer_ppar, PropostaRecebAutoConfirmado.NumParcGerPpar_rea) AS NumParcGer_Prc, ")
                     strSQL.Append(" PropostaVenda.Obs_pven, ")
@@ -1555,6 +1555,9 @@ Public Class GerBoletoManutencao
                 msgValidacao = "Não é permitido alterar a data de vencimento para boletos do banco "
                 If banco = 341 Then
                     msgValidacao = msgValidacao & "341 - Itaú - tipo de cobrança 2 -  Débito automático"
+                    Return msgValidacao
+                ElseIf banco = 1 Then
+                    msgValidacao = msgValidacao & "001 - Banco do Brasil - tipo de cobrança 2 -  Débito automático"
                     Return msgValidacao
                 ElseIf banco = 104 Then
                     msgValidacao = msgValidacao & "104 - Caixa Econômica Federal - tipo de cobrança 5 -  Débito automático"
