@@ -172,7 +172,7 @@ Partial Public Class GerBoletoOffLine
             ResultadoExportacao = ExportarBoletos(UltimoSincronismo)
 
             'se exportou com sucesso, alterar a data de ultimo sincronismo
-            If ResultadoExportacao Then
+            If ResultadoImportacao AndAlso ResultadoExportacao Then
                 ' The stored Now is text in the current culture with no milliseconds, and 145
                 ' reads it back with CDate in the same culture. Changing either format or
                 ' culture breaks that round trip. Because milliseconds are dropped and 21 uses
@@ -210,7 +210,7 @@ Partial Public Class GerBoletoOffLine
             ' date.
             XmlBoletoOff = ObtenhaCargaDeBoletosDoServidor(CDate(dataInformada))
 
-            If Not IsNothing(XmlBoletoOff) Then
+            If Not IsNothing(XmlBoletoOff) AndAlso XmlBoletoOff.DocumentElement IsNot Nothing Then
                 Dim Xml As String
 
                 Xml = XMLSerializador.Serializar(XmlBoletoOff)
@@ -440,6 +440,7 @@ Partial Public Class GerBoletoOffLine
                 ' This is captured after the history reset, so it holds the historical due
                 ' date when history exists.
                 Dim DataVencAnterior As Date = BoletoInfo.DataVenc_bol
+                Dim ValDocOriginal As Double = BoletoInfo.ValDoc_Bol
 
                 CodigoDeBarras = gerBO.MontarCodigoDeBarras(CStr(Banco), 9, CDate(DataVencimento), BoletoInfo.ValDoc_Bol, BoletoInfo.CampoLivre_Bol)
                 LinhaDigitavel = gerBO.MontarLinhaDigitavel(CodigoDeBarras)
@@ -461,7 +462,7 @@ Partial Public Class GerBoletoOffLine
                 If BoletoHistorico.DefaultView.RecordCount > 0 Then
                     ValDocAnterior = BoletoHistorico.ValDocHist_bhist
                 Else
-                    ValDocAnterior = BoletoInfo.ValDoc_Bol
+                    ValDocAnterior = ValDocOriginal
                 End If
 
                 'metodo alterado para salvar no historico as informações do boleto a ser alterado. Estava salvando o que será alterado.
