@@ -460,7 +460,7 @@ Partial Public Class GerBoletoOffLine
                 dadosDescontoCustas.Obs_Dct = custas.Obs
                 dadosDescontoCustas.CapRepasse_dct = custas.CapRepasse
 
-                daoDescontoCustas.Delete(dadosDescontoCustas.Empresa_Dct, dadosDescontoCustas.NumParcGer_Dct, dadosDescontoCustas.NumParc_Dct, dadosDescontoCustas.NumVend_Dct, dadosDescontoCustas.NumVend_Dct, dadosDescontoCustas.Obra_Dct, dadosDescontoCustas.Tipo_Dct)
+                daoDescontoCustas.Delete(dadosDescontoCustas.Empresa_Dct, dadosDescontoCustas.NumParcGer_Dct, dadosDescontoCustas.NumParc_Dct, dadosDescontoCustas.NumVend_Dct, dadosDescontoCustas.Num_Dct, dadosDescontoCustas.Obra_Dct, dadosDescontoCustas.Tipo_Dct)
                 daoDescontoCustas.Insert(dadosDescontoCustas)
             Next
         Catch ex As Exception
