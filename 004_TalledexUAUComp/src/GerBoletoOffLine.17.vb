@@ -128,7 +128,7 @@ Partial Public Class GerBoletoOffLine
         Try
             ' HttpWebRequest.GetResponse throws WebException for error status codes, so those
             ' reach the Catch block. The Else branch only sees other non-OK responses.
-            Dim res As System.Net.HttpWebResponse = DirectCast(CType(System.Net.WebRequest.Create(servBoletoOffline.Url), System.Net.HttpWebRequest).GetResponse(), System.Net.HttpWebResponse)
+            Using res As System.Net.HttpWebResponse = DirectCast(CType(System.Net.WebRequest.Create(servBoletoOffline.Url), System.Net.HttpWebRequest).GetResponse(), System.Net.HttpWebResponse)
             If res.StatusCode.Equals(Net.HttpStatusCode.OK) Then
                 Return True
             Else
@@ -138,6 +138,7 @@ Partial Public Class GerBoletoOffLine
                 GravaLogDeEvento("Sincronismo", codigoErro, "BoletoOff", "Sincronismo", "Sincronismo")
                 Return False
             End If
+            End Using
         Catch ex As System.Net.WebException
             TratarErroDeConexão(ex)
             Return False
