@@ -467,7 +467,7 @@ Partial Public Class GerCat : Implements IDisposable
                 ' In Visual Basic, Nothing = "" is True, so both Nothing and an empty string leave
                 ' the CAT number unfiltered.
                 If Not numCapRH = "" Then
-                    .Where.NumCapRH_cat.Operator = WhereParameter.Operand.IsNotNull
+                    .Where.NumCapRH_cat.Operator = WhereParameter.Operand.Equal
                     .Where.NumCapRH_cat.Value = numCapRH
                     .Where.NumCapRH_cat.UseParameter = False
                 End If
