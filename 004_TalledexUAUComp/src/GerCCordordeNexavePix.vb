@@ -76,6 +76,7 @@ Public Class GerCCordordeNexavePix
 
             Dim ChavePix As CCordordeNexavePix = New CCordordeNexavePix
             ChavePix.Insert(Info)
+            Return True
 
         Catch ex As Exception
             Throw
