@@ -608,8 +608,8 @@ Public Class GerCCorrente
                     .AppendLine(" FROM   CCorrenteLocalArquivo ")
                     .AppendLine(" INNER JOIN LocalArquivoBancario ")
                     .AppendLine("   ON LocalArquivoBancario.NumLocArqBancario_clab = CCorrenteLocalArquivo.NumLocArqBancario_cla ")
-                    .Append(" WHERE  CCorrenteLocalArquivo.Empresa_cla = ").AppendLine(empresas)
-                    .Append(" AND LocalArquivoBancario.TipoArq_clab = ").AppendLine(tipo)
+                    .AppendLine(" WHERE  CCorrenteLocalArquivo.Empresa_cla = CCorrente.Empresa_banco ")
+                    .Append(" AND LocalArquivoBancario.TipoArq_clab = ").Append(tipo).AppendLine(") ")
 
                 End If
 
@@ -811,9 +811,8 @@ Public Class GerCCorrente
             Return cCorrente
 
         Catch ex As Exception
-            ' Any failure returns an empty CCorrente instead of throwing. Callers cannot tell
-            ' an error from an empty result.
-            Return New Repositorio.CCorrente
+            ' Any failure is passed on to the caller.
+            Throw
         End Try
 
     End Function
