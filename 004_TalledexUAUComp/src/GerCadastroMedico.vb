@@ -133,7 +133,9 @@ Public Class GerCadastroMedico
             Return resultado
 
         Catch ex As Exception
-            transacao.RollbackTransaction()
+            If transacao IsNot Nothing Then
+                transacao.RollbackTransaction()
+            End If
             resultado.AddMensagem("Erro ao gravar registro:" & vbNewLine & ex.Message)
             Throw
         End Try
