@@ -491,7 +491,8 @@ Partial Public Class GerCalculoFolha
                     Else
                         ' A repeated key moves Chave to the NumCapRhAnt_LF, NumAnt_LF and
                         ' NumMotAnt_LF values of the current row.
-                        If Not objLicFunc.IsColumnNull("NumAnt_LF") Or objLicFunc.GetColumn("NumAnt_LF").value <> 0 Then
+                        QtdeAfast = 0
+                        If Not objLicFunc.IsColumnNull("NumAnt_LF") AndAlso objLicFunc.GetColumn("NumAnt_LF").value <> 0 Then
                             Chave = CStr(objLicFunc.GetColumn("NumCapRhAnt_LF").value & "|" & objLicFunc.GetColumn("NumAnt_LF").value & "|" & objLicFunc.GetColumn("NumMotAnt_LF").value)
                         End If
                     End If
