@@ -143,7 +143,7 @@ Partial Public Class GerCalculoFolha
 
             ' DateSerial rolls an invalid day over into the next month. Without this clamp, a
             ' reference day of 30 in a February end month would put the anchor in March.
-            If Month(dtmDataFim) = 2 Then
+            If intDiaRef > 28 Then
                 intUltimoDia = QuantosDiasTemOMes(dtmDataFim)
 
                 If (intDiaRef > intUltimoDia) Then
