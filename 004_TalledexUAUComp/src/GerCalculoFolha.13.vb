@@ -334,6 +334,7 @@ Partial Public Class GerCalculoFolha
 
             While Not objProvDescCalcMes.DefaultView.EOF
                 MatrizProporcionalidade = clsProventoDesconto.MontarDadosProporcionalidade(objProvDescCalcMes.GetColumn("DiasTrabDescFolha_PD"))
+                qtdeDiasAfastadosNoMes = 0
 
                 For i = 0 To UBound(MatrizProporcionalidade)
                     qtdeDiasAfastadosNoMes += RetornaQtdeDiasNaoTrabalhadosMes(numCapRH, dtmReferencia, objProvDescCalcMes.GetColumn("empresa"), objProvDescCalcMes.GetColumn("obra").ToString, False, mesComercial, MatrizProporcionalidade(i), dtmDataFolha, objProvDescCalcMes.GetColumn("dtAdimissao_CapRH"))
@@ -406,6 +407,7 @@ Partial Public Class GerCalculoFolha
 
             While Not objProvDescRescisao.DefaultView.EOF
                 MatrizProporcionalidade = clsProventoDesconto.MontarDadosProporcionalidade(objProvDescRescisao.GetColumn("DiasTrabDescRescisao_PD"))
+                qtdeDiasAfastadosNoMes = 0
 
                 For i = 0 To UBound(MatrizProporcionalidade)
                     qtdeDiasAfastadosNoMes += RetornaQtdeDiasNaoTrabalhadosMes(numCapRH, dtmReferencia, objProvDescRescisao.GetColumn("empresa"), objProvDescRescisao.GetColumn("obra").ToString,
