@@ -78,7 +78,7 @@ Partial Public Class GerCalculoFolha
         Dim obTempoServ As New ConversaoDatas
 
         SQL.AppendLine("SELECT ")
-        SQL.AppendLine("   CASE WHEN dataInicioFerias < dataInicioMesFolha AND dataTerminoFerias < dataTerminoMesFolha ")
+        SQL.AppendLine("   CASE WHEN dataInicioFerias < dataInicioMesFolha ")
         SQL.AppendLine("       THEN dataInicioMesFolha 	ELSE dataInicioFerias")
         SQL.AppendLine("   END AS inicioNoMesFolha,")
 
@@ -107,7 +107,10 @@ Partial Public Class GerCalculoFolha
         rsFerias = objFAux.LoadSqlRecordset(SQL.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
 
         If rsFerias.RecordCount > 0 Then
-            dias = objData.RetornarQtdeDiaUtil(CDate(rsFerias.Fields("inicioNoMesFolha").Value), CDate(rsFerias.Fields("terminoNoMesFolha").Value), empresa, obra, sabadoUtil)
+            Do While Not rsFerias.EOF
+                dias += objData.RetornarQtdeDiaUtil(CDate(rsFerias.Fields("inicioNoMesFolha").Value), CDate(rsFerias.Fields("terminoNoMesFolha").Value), empresa, obra, sabadoUtil)
+                rsFerias.MoveNext()
+            Loop
         End If
 
         Return dias
