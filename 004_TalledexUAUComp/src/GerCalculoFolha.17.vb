@@ -134,6 +134,7 @@ Partial Public Class GerCalculoFolha
                 .AppendLine("                   FROM CapRhAlocacao")
                 .AppendLine("                   ) CapRhEmpresa")
                 .AppendLine("               ON CapRhEmpresa.NumCapRh_CapEmp = TabResultado.numCap")
+                .AppendLine(String.Format("              AND {0} = CapRHEmpresa.DataFolha_CapEmp", IIf(buscarPorDtPrevistaPgto, "dataPrevistaPgtoLiquidoMesAno", "DataSefip")))
                 If empObras <> "" Then
                     .AppendLine(String.Format("        INNER JOIN( SELECT * FROM Fn_ListEmpObr('{0}',',')) AS EmpObr", empObras.Replace("'", "''")))
                     .AppendLine("                 ON CapRhEmpresa.Empresa_CapEmp = EmpObr.Empresa")
