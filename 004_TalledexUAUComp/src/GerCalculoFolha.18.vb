@@ -90,6 +90,9 @@ Partial Public Class GerCalculoFolha
                     .AppendLine("			VwRubricasTotal.Empresa,          VwRubricasTotal.CodESocial_dpes, VwRubricasTotal.MatFunc_CapRh,    VwRubricasTotal.DataAnoAq,       VwRubricasTotal.NumFer,")
                     .AppendLine("			VwRubricasTotal.Estagiario_CapRH, VwRubricasTotal.CodPes_CapRH,    VwRubricasTotal.CredDeb,          VwRubricasTotal.DataAqFerias,    VwRubricasTotal.DataPgtoLiquidoMesAno,")
                     .AppendLine("			VwRubricasTotal.DataAcordoDissidio,       VwRubricasTotal.TipoAcordoDissidio")
+                    If buscarPorDtPrevistaPgto Then
+                        .AppendLine("			, VwRubricasTotal.dataPrevistaPgtoLiquidoMesAno")
+                    End If
                     .AppendLine("			FROM VwRubricasTotal")
                     .AppendLine("			UNION ALL")
                     ' Adds one discount row to each termination payroll. It has code 357 keyed to
@@ -99,13 +102,16 @@ Partial Public Class GerCalculoFolha
                     .AppendLine("	   SELECT DISTINCT VwRubricasTotal.TipoDeCalculo,    VwRubricasTotal.NumCapRh,        357 AS CodProvDesc,				VwRubricasTotal.DataFolha,       '357-' + CAST(Empresa AS VARCHAR) AS CodRubrica,")
                     .AppendLine($"			'Desconto líquido rescisão' AS Descricao, 'D' AS Tipo_PD,          VwRubricasTotal.ValorLiquido,     1 AS Quantidade,				 '{New GerProventoDesconto().RubricaOutrosValoresInformativos}' AS NuturezaRubrica,")
                     .AppendLine("			'N' AS Irrf_PD,		             'N' AS Inss_PD,		           'N' AS Fgts_PD,                   '00' AS CodIncINSS,              NULL AS OcorrenciaSefip_CapRH,")
-                    .AppendLine("			'79' AS CodIncIRRF,               '00' AS CodIncFGTS,              VwRubricasTotal.ValorUnitario,    0 AS FatorRubrica,")
+                    .AppendLine("			'79' AS CodIncIRRF,               '00' AS CodIncFGTS,              VwRubricasTotal.ValorLiquido AS ValorUnitario,    0 AS FatorRubrica,")
                     .AppendLine("			1 AS VerbaInss_PD,                VwRubricasTotal.NumRes,          1 AS VerbaIrrf_PD,                1 AS VerbaIrrfPlr_PD,            1 AS Rescisao_PD,")
                     .AppendLine("			1 AS DecTerceiro_PD,              1 AS Ferias_PD,                  1 AS BaseAdtoQuinz_PD,            1 AS BaseCalculo_PD,             VwRubricasTotal.MesFolha,")
                     .AppendLine("			VwRubricasTotal.DataCadastro,     'V' AS QtdeValor_PD,             VwRubricasTotal.Complementar_Res, VwRubricasTotal.NumRecibo,       VwRubricasTotal.DataSefip,")
                     .AppendLine("			VwRubricasTotal.Empresa,          VwRubricasTotal.CodESocial_dpes, VwRubricasTotal.MatFunc_CapRh,    VwRubricasTotal.DataAnoAq,       VwRubricasTotal.NumFer,")
                     .AppendLine("			VwRubricasTotal.Estagiario_CapRH, VwRubricasTotal.CodPes_CapRH,    'D' AS CredDeb,                   VwRubricasTotal.DataAqFerias,    VwRubricasTotal.DataPgtoLiquidoMesAno,")
                     .AppendLine("			VwRubricasTotal.DataAcordoDissidio,       VwRubricasTotal.TipoAcordoDissidio")
+                    If buscarPorDtPrevistaPgto Then
+                        .AppendLine("			, VwRubricasTotal.dataPrevistaPgtoLiquidoMesAno")
+                    End If
                     .AppendLine("      FROM VwRubricasTotal")
                     .AppendLine($"          WHERE TipoDeCalculo = {EnTipoCalculoFolha.Rescisao.GetHashCode()}")
                     ' The alias reuses the view's name so the outer column references work in both
@@ -224,9 +230,9 @@ Partial Public Class GerCalculoFolha
                 .AppendLine("CASE WHEN CodIncIRRF IS NULL THEN 'Inc. IRRF' ELSE 'Preenchido' END CodIncIRRF,")
                 .AppendLine("CASE WHEN CodIncFGTS IS NULL THEN 'Inc. FGTS' ELSE 'Preenchido' END CodIncFGTS")
                 .AppendLine("FROM VwRubricas")
-                ' The inner join drops items whose CodPes_CapRH has no Pessoas row, employer-level
+                ' The left join keeps items whose CodPes_CapRH has no Pessoas row, employer-level
                 ' items included.
-                .AppendLine("INNER JOIN Pessoas ON VwRubricas.CodPes_CapRH = Pessoas.Cod_Pes")
+                .AppendLine("LEFT JOIN Pessoas ON VwRubricas.CodPes_CapRH = Pessoas.Cod_Pes")
                 ' empresas goes into the SQL text as is, so it must be a non-empty comma-separated
                 ' list.
                 .AppendLine($"WHERE Empresa IN ({empresas}) AND DataFolha BETWEEN @mesFechamento AND @fimMesFechamento")
