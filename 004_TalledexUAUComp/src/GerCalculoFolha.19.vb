@@ -117,7 +117,7 @@ Partial Public Class GerCalculoFolha
         Dim CapacitacaoRH As New Talledex.UAU.Repositorio.CapacitacaoRH
         Try
             strQuery.AppendLine("DECLARE @MesFase As DATETIME")
-            strQuery.AppendLine(String.Format("   SET @MesFase = '{0}'", mesDataFase))
+            strQuery.AppendLine(String.Format("   SET @MesFase = {0}", MetodosGerais.FormatarDataBD(mesDataFase, False)))
             strQuery.AppendLine(" SELECT TAB2.NumCapRH")
             strQuery.AppendLine("       ,TAB2.tpPgto")
             strQuery.AppendLine("       ,TAB2.dtPgto")
