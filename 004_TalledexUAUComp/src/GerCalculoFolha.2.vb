@@ -111,7 +111,7 @@ Partial Public Class GerCalculoFolha
          LEFT JOIN ProvDescCalcMes ON NumCapRH_CalM = NumCapRH_PDCM AND DataFolha_CalM = DataFolha_PDCM AND CodProvDesc_PDCM IN(" & Rubicas & ")
    UNION ALL
       SELECT 'Adiantamento' AS tipoCalc, NumCapRH_AdQ AS NumCapRh, DataFolha_AdQ AS DataFolha, CodProvDesc_PdAdQ AS CodProvDesc FROM AdiantamentoQuinz
-         LEFT JOIN ProvDescAdiantQuinz ON NumCapRH_AdQ = NumCapRH_PdAdQ AND DataFolha_AdQ = DataFolha_PdAdQ AND CodProvDesc_AdQ IN(" & Rubicas & ")
+         LEFT JOIN ProvDescAdiantQuinz ON NumCapRH_AdQ = NumCapRH_PdAdQ AND DataFolha_AdQ = DataFolha_PdAdQ AND CodProvDesc_PdAdQ IN(" & Rubicas & ")
    UNION ALL   
       SELECT 'Decimoterceiro' AS tipoCalc, NumCapRH_DTer AS NumCapRh, DataFolha_DTer AS DataFolha, CodProvDesc_PDDTer AS CodProvDesc FROM DecimoTerceiro
          LEFT JOIN ProvDescDTer ON NumCapRH_DTer = NumCapRH_PDDTer AND DataFolha_DTer = DataFolha_PDDTer AND CodProvDesc_PDDTer IN(" & Rubicas & ")
