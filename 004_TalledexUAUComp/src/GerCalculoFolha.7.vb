@@ -259,10 +259,10 @@ Partial Public Class GerCalculoFolha
 
             strSql = strInsert
 
-            ' This SELECT has no NOT NULL wrapper. Every employee with a vacation in that
-            ' acquisition year gets a TIPO 9 row, and it is entirely NULL when no period carries
-            ' the code.
-            strSql = strSql & " SELECT DISTINCT 9 AS TIPO, 'Férias com 13º' AS Descr, Empresa_Fer as Empresa, Obra_Fer as Obra, NumCapRH_Fer as NumCapRH, YEAR(Ferias.DataAnoAq_Fer) AS AnoDataFolha" & vbCrLf & _
+            ' The NOT NULL wrapper removes the all-NULL rows of employees whose vacation periods
+            ' in that acquisition year lack the code.
+            strSql = strSql & " SELECT * FROM (" & vbCrLf & _
+                "   SELECT DISTINCT 9 AS TIPO, 'Férias com 13º' AS Descr, Empresa_Fer as Empresa, Obra_Fer as Obra, NumCapRH_Fer as NumCapRH, YEAR(Ferias.DataAnoAq_Fer) AS AnoDataFolha" & vbCrLf & _
                 " , (SELECT CAL.Valor_Fer FROM Ferias CAL " & JoinTPD & Criterio & " AND MONTH(CAL.DataInicio_Fer) = 1 ) as DataFolhaJan" & vbCrLf & _
                 " , (SELECT CAL.Valor_Fer FROM Ferias CAL " & JoinTPD & Criterio & " AND MONTH(CAL.DataInicio_Fer) = 2 ) as DataFolhaFev" & vbCrLf & _
                 " , (SELECT CAL.Valor_Fer FROM Ferias CAL " & JoinTPD & Criterio & " AND MONTH(CAL.DataInicio_Fer) = 3 ) as DataFolhaMar" & vbCrLf & _
@@ -275,7 +275,9 @@ Partial Public Class GerCalculoFolha
                 " , (SELECT CAL.Valor_Fer FROM Ferias CAL " & JoinTPD & Criterio & " AND MONTH(CAL.DataInicio_Fer) = 10 ) as DataFolhaOut" & vbCrLf & _
                 " , (SELECT CAL.Valor_Fer FROM Ferias CAL " & JoinTPD & Criterio & " AND MONTH(CAL.DataInicio_Fer) = 11 ) as DataFolhaNov" & vbCrLf & _
                 " , (SELECT CAL.Valor_Fer FROM Ferias CAL " & JoinTPD & Criterio & " AND MONTH(CAL.DataInicio_Fer) = 12 ) as DataFolhaDez" & vbCrLf & _
-                " FROM Ferias WHERE YEAR(Ferias.DataAnoAq_Fer) = " & intAno & vbCrLf
+                " FROM Ferias WHERE YEAR(Ferias.DataAnoAq_Fer) = " & intAno & vbCrLf & _
+                " ) AS TABCALC WHERE DataFolhaJan IS NOT NULL OR DataFolhaFev IS NOT NULL OR DataFolhaMar IS NOT NULL OR DataFolhaAbr IS NOT NULL OR DataFolhaMai IS NOT NULL OR DataFolhaJun IS NOT NULL " & vbCrLf & _
+                " OR DataFolhaJul IS NOT NULL OR DataFolhaAgo IS NOT NULL OR DataFolhaSet IS NOT NULL OR DataFolhaOut IS NOT NULL OR DataFolhaNov IS NOT NULL OR DataFolhaDez IS NOT NULL"
 
 
             Cnuau.Execute(strSql)
