@@ -483,7 +483,7 @@ Partial Public Class GerCalculoFolha
 
             If Not blnNovo And blnObraSCP And strEmpObraRAIS <> "" Then
                 strEmpObraRAIS = Replace(strEmpObraRAIS, "'", "")
-                strSQL = strSQL & " INNER JOIN (SELECT * FROM fn_ListEmpObr('" & strEmpObraRAIS & "', ',')) EmpObr ON EmpObr.Empresa = Codigo_Emp " & vbCrLf
+                strSQL = strSQL & " INNER JOIN (SELECT * FROM fn_ListEmpObr('" & strEmpObraRAIS & "', ',')) EmpObr ON EmpObr.Empresa = Codigo_Emp AND EmpObr.Obra = Cod_obr " & vbCrLf
             End If
 
             Dim blnAchou As Boolean = False
