@@ -592,7 +592,7 @@ Public Class GerCalculoIRRF : Implements IDisposable
 
             If Not objCalc.DefaultView.EOF Then
                 If ExisteCalculoNaDataVigenciaTabelaIRRF(tipoIRRF, dataVigenciaTabelaIRRF, CDate(objCalc.GetColumn("DataInicioVigencia"))) Then
-                    Return True
+                    Return False
                 Else
                     Return Not ExisteCalculoNaDataVigenciaTabelaIRRF(tipoIRRF, dataVigenciaTabelaIRRF, Nothing)
                 End If
@@ -1099,7 +1099,7 @@ Public Class GerCalculoIRRF : Implements IDisposable
 
             'Adiantamento Quinz
             str.AppendLine(String.Format(
-" SELECT NumCapRH_AdQ, SUM(CASE WHEN VerbaIrrf_PD = 0 THEN ProvDesc.Valor_PDAdq ELSE 0 END) AS VlrIRRFAdQ 
+" SELECT NumCapRH_AdQ AS NumCapRH, SUM(CASE WHEN VerbaIrrf_PD = 0 THEN ProvDesc.Valor_PDAdq ELSE 0 END) AS ValorIRRFPago 
                                      FROM AdiantamentoQuinz 
                                      LEFT JOIN VwProvDescAdiantQuinz AS ProvDesc 
                                      ON ProvDesc.NumCapRH_PdAdQ = AdiantamentoQuinz.NumCapRH_AdQ AND AdiantamentoQuinz.DataFolha_AdQ = ProvDesc.DataFolha_PdAdQ 
