@@ -364,10 +364,13 @@ Public Class GerCampoCustomizado
 
             ' Each registered field of the process is sent to ExcluirCamposCustomizado one at a
             ' time. Fixed fields are kept and add a message.
+            Dim todosExcluidos As Boolean = True
             Do While camposCustomizados.DefaultView.EOF = False
                 ExcluirCamposCustomizado(camposCustomizados.GetInfoData, resultado)
+                todosExcluidos = todosExcluidos And resultado.Sucesso
                 camposCustomizados.MoveNext()
             Loop
+            resultado.Sucesso = todosExcluidos
 
             If resultado.Sucesso Then
 
