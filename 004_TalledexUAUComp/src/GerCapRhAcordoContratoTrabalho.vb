@@ -1045,6 +1045,7 @@ Public Class GerCapRhAcordoContratoTrabalho
 
             While Not oProvDecsRes.DefaultView.EOF
 
+                QtDiasNTrab = 0
                 DiasTrab = oProvent.MontarDadosProporcionalidade(CInt(oProvDecsRes.GetColumn("DiasTrabDescRescisao_PD")))
 
                 For c As Integer = 0 To UBound(DiasTrab)
