@@ -212,7 +212,7 @@ Partial Public Class GerCapacitacao
                     sTexto = sTexto & "Obra destino" & vbCrLf
                 End If
 
-                If .TipoTrans_CapRhTra = 1 AndAlso (.IsColumnNull("MotivoDeslig_CapRhTra") Or Not .GetValueColumn("TipoAdmDestino_CapRhTra") > 0) Then
+                If .TipoTrans_CapRhTra = 1 AndAlso (.IsColumnNull("MotivoDeslig_CapRhTra") Or Not .GetValueColumn("MotivoDeslig_CapRhTra") > 0) Then
                     sTexto = sTexto & "Motivo de desligamento" & vbCrLf
                 End If
 
