@@ -404,8 +404,8 @@ Partial Public Class GerCapacitacao
                 .AppendLine("     FROM ProvDescFunc AS pdf ")
                 .AppendLine("LEFT JOIN EventoConfirmado AS ec  ")
                 .AppendLine($"      ON {GerProventoDesconto.RetornaScriptSQLChaveS1010Func} = IdRegistro_evtc")
-                .AppendLine($"   WHERE ec.CodTipo_evtc = '{Repositorio.TipoEvento.EnumeradorEventosEsocial.S1010.Codigo}' ")
-                .AppendLine($"     AND pdf.NumCapRH_PDFunc = {numCaprh} ")
+                .AppendLine($"     AND ec.CodTipo_evtc = '{Repositorio.TipoEvento.EnumeradorEventosEsocial.S1010.Codigo}' ")
+                .AppendLine($"   WHERE pdf.NumCapRH_PDFunc = {numCaprh} ")
                 .AppendLine(" ORDER BY  Vinc")
 
 
@@ -441,12 +441,12 @@ Partial Public Class GerCapacitacao
                 With sql
                     .Append("UPDATE ProvDescFunc ")
                     .Append("   SET AtInat_PDFunc = 1 ")
-                    .Append($"WHERE CodProvDesc_PDFunc IN ({rubricasLicaoPagoPeloINSS}) ")
+                    .Append($"WHERE CodProvDesc_PDFunc IN ({rubricasLicaoPagoPeloINSS}) AND NumCapRH_PDFunc = {numCaprh} ")
                 End With
             End If
 
             If rubricasDezembro <> "" Then
-                sql.Append($"DELETE FROM ProvDescFunc WHERE CodProvDesc_PDFunc IN ({rubricasDezembro})")
+                sql.Append($"DELETE FROM ProvDescFunc WHERE CodProvDesc_PDFunc IN ({rubricasDezembro}) AND NumCapRH_PDFunc = {numCaprh}")
             End If
 
 
