@@ -114,7 +114,7 @@ Partial Public Class GerCapacitacao
             Select Case blnValor
                 Case 0
                     mensagem = "0 - Não"
-                Case 1
+                Case True
                     mensagem = "1 - Sim"
             End Select
         Else
@@ -122,7 +122,7 @@ Partial Public Class GerCapacitacao
             Select Case blnValor
                 Case 0
                     mensagem = "0 - Sim"
-                Case 1
+                Case True
                     mensagem = "1 - Não"
             End Select
         End If
