@@ -217,7 +217,7 @@ Partial Public Class GerCapacitacao
 	                    SELECT tpRend, NumCapRH_Cal AS NumCapRH, Pessoas.cpf_pes AS cpfDep, 
                                vlrDedDepOriginal, vlrDedDepCalc, QtdeDepCalc, dtnasc_pes, QtdDepBD,                               
                                 ROW_NUMBER() OVER(
-                                    PARTITION BY tpRend, TabDedDepen.NumCapRH_Cal
+                                    PARTITION BY tpRend, TabDedDepen.NumCapRH_Cal, TabDedDepen.DataPgto_Cal, TabDedDepen.vlrDedDepOriginal
                                     ORDER BY dtnasc_pes DESC
                                 ) AS NumRow,
 						       (CASE WHEN QtdDepBD > QtdeDepCalc THEN QtdeDepCalc
@@ -288,6 +288,7 @@ Partial Public Class GerCapacitacao
                                     ON NumCapRH_evtp = Num_CapRH
                                         AND {(IIf(numSeq > 0, "NumSeq_evtp = " & numSeq, "NumLote_evtp = " & numLote))}
                                 WHERE   {ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("Pessoas.dtnasc_pes", False)} <= EventoPendente.DataFolha_evtp
+                                    AND CapacitacaoRH.Num_CapRH = TabDedDepen.NumCapRH_Cal
                                     AND {ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("ISNULL(Dependente.DataBaixaIRRF_Dep, EventoPendente.DataFolha_evtp)", False)} >= EventoPendente.DataFolha_evtp
                                     AND {ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("ISNULL(Dependente.DataInicio_Dep, EventoPendente.DataFolha_evtp)", False)} <= EventoPendente.DataFolha_evtp
                                     AND {ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("ISNULL(Dependente.DataCancelamento_Dep, EventoPendente.DataFolha_evtp)", False)} >= EventoPendente.DataFolha_evtp
