@@ -8,6 +8,12 @@ Imports UAUADODB
 
 Partial Public Class GerCapacitacao
 
+    Private mesListaSalarioFuncionario As Date
+    Private funcionariosListaSalario As String
+    Private ListHorasFuncionario As List(Of SalarioFuncionarioDTO)
+    Private mesListaHorasFuncionario As Date
+    Private funcionariosListaHoras As String
+
     ''' <summary>
     ''' Returns the person's CapacitacaoRH rows with their position. When blnTemCapRH is False,
     ''' intNumCapRH is ignored and every record of the person is returned.
@@ -119,12 +125,13 @@ Partial Public Class GerCapacitacao
             ' MAX returns NULL on an empty table, and the next line turns that into 0.
             objInteracao.Query.AddResultColumn("MAX(Num_CapRH)", CapacitacaoRH.ColumnNames.Num_CapRH)
             objInteracao.Query.Load()
-            ' An exception is caught and discarded, and the function then returns the Integer
-            ' default of 0, the same value as for an empty table.
-            Dim IntMaxNumCap As Integer = IIf(IsDBNull(objInteracao.DefaultView.Fields(CapacitacaoRH.ColumnNames.Num_CapRH)), 0, objInteracao.DefaultView.Fields(CapacitacaoRH.ColumnNames.Num_CapRH).Value)
+            ' An exception is passed on to the caller, so it is not confused with the 0
+            ' returned for an empty table.
+            Dim IntMaxNumCap As Integer = IIf(IsDBNull(objInteracao.DefaultView.Fields(CapacitacaoRH.ColumnNames.Num_CapRH).Value), 0, objInteracao.DefaultView.Fields(CapacitacaoRH.ColumnNames.Num_CapRH).Value)
             objInteracao = Nothing
             Return IntMaxNumCap
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
@@ -264,11 +271,14 @@ Partial Public Class GerCapacitacao
 
         Try
             'Caso já tenha consultado aproveita a variavel de lista já carregada para buscar o salário
-            If ListSalarioFuncionario IsNot Nothing Then
+            If ListSalarioFuncionario IsNot Nothing AndAlso mesListaSalarioFuncionario = mesReferencia Then
                 ' Once the list is cached, only a single id is answered. A comma-separated
                 ' list returns 0.
                 If Not funcionarios.Contains(",") Then
-                    Return ListSalarioFuncionario.Find(Function(objFunc) objFunc.NumCapRH = CInt(funcionarios)).Salario_Final
+                    Dim objSalario As SalarioFuncionarioDTO = ListSalarioFuncionario.Find(Function(objFunc) objFunc.NumCapRH = CInt(funcionarios))
+                    If objSalario IsNot Nothing OrElse funcionarios = funcionariosListaSalario Then
+                        Return objSalario.Salario_Final
+                    End If
                 Else
                     Return 0
                 End If
@@ -278,6 +288,8 @@ Partial Public Class GerCapacitacao
             Using objCapRh As New CapacitacaoRH
                 objCapRh.loadDefaultView(QueryConsultarSalarioFuncionario(funcionarios, mesReferencia))
                 ListSalarioFuncionario = New List(Of SalarioFuncionarioDTO)(objCapRh.GetToList(Of SalarioFuncionarioDTO))
+                mesListaSalarioFuncionario = mesReferencia
+                funcionariosListaSalario = funcionarios
             End Using
 
             ' The list is set by now, so this call always takes the cached branch above.
@@ -343,9 +355,12 @@ Partial Public Class GerCapacitacao
 
         Try
             'Caso já tenha consultado aproveita a variavel de lista já carregada para buscar as horas
-            If ListSalarioFuncionario IsNot Nothing Then
+            If ListHorasFuncionario IsNot Nothing AndAlso mesListaHorasFuncionario = mesReferencia Then
                 If Not funcionarios.Contains(",") Then
-                    Return ListSalarioFuncionario.Find(Function(objFunc) objFunc.NumCapRH = CInt(funcionarios)).HorasTrab_Final
+                    Dim objHoras As SalarioFuncionarioDTO = ListHorasFuncionario.Find(Function(objFunc) objFunc.NumCapRH = CInt(funcionarios))
+                    If objHoras IsNot Nothing OrElse funcionarios = funcionariosListaHoras Then
+                        Return objHoras.HorasTrab_Final
+                    End If
                 Else
                     Return 0
                 End If
@@ -354,7 +369,9 @@ Partial Public Class GerCapacitacao
             'Busca as horas com base nos dados informados caso não carregou a lista
             Using objCapRh As New CapacitacaoRH
                 objCapRh.loadDefaultView(QueryConsultaHorasTrabalhadaFuncionario(funcionarios, mesReferencia))
-                ListSalarioFuncionario = New List(Of SalarioFuncionarioDTO)(objCapRh.GetToList(Of SalarioFuncionarioDTO))
+                ListHorasFuncionario = New List(Of SalarioFuncionarioDTO)(objCapRh.GetToList(Of SalarioFuncionarioDTO))
+                mesListaHorasFuncionario = mesReferencia
+                funcionariosListaHoras = funcionarios
             End Using
 
             Return ConsultarHorasFuncionarioFuncionario(funcionarios, mesReferencia)
