@@ -193,13 +193,13 @@ Partial Public Class GerCapacitacao
             End If
 
             lstCapRHTransferencia = objTransferencia.ToList(Of CapRHTransferenciaInfo)()
-            ' The loop overwrites on every match without stopping, so the ordering decides which
-            ' qualifying transfer's registration is returned. A transfer starting exactly on
-            ' mesReferencia does not count, because the comparison is strict.
+            ' A transfer stores the registration held before it. Newest first, the loop ends on the
+            ' earliest transfer starting after mesReferencia, whose origin registration was valid
+            ' at that date; with none, the current registration is kept.
             lstCapRHTransferencia.OrderByDescending(Function(i) i.DataInicio_CapRhTra).ToList().
                 ForEach(
                 Sub(transferencia)
-                    If transferencia.DataInicio_CapRhTra < mesReferencia Then
+                    If transferencia.DataInicio_CapRhTra > mesReferencia Then
                         matricula = transferencia.MatriculaOrigem_CapRhTra
                     End If
                 End Sub)
@@ -239,12 +239,12 @@ Partial Public Class GerCapacitacao
 
             lstCapRHTransferencia = objTransferencia.ToList(Of CapRHTransferenciaInfo)()
 
-            ' Same overwrite rule as the registration lookup: the order and the strict less-than
-            ' decide which transfer's admission type is kept.
+            ' Same rule as the registration lookup: the origin admission type of the earliest
+            ' transfer starting after mesReferencia is kept.
             lstCapRHTransferencia.OrderByDescending(Function(i) i.DataInicio_CapRhTra).ToList().
                 ForEach(
                 Sub(transferencia)
-                    If transferencia.DataInicio_CapRhTra < mesReferencia Then
+                    If transferencia.DataInicio_CapRhTra > mesReferencia Then
                         admissao = transferencia.TipoAdmOrigem_CapRhTra
                     End If
                 End Sub)
