@@ -43,7 +43,7 @@ Partial Public Class GerCapacitacao
                 objResultadoExec.Sucesso = False
             End If
 
-            If oCapRHEstagiarioInfo.IsColumnNull(oCapRHEstagiarioInfo.ColumnNames.DataAlt_CapRhEst) Then
+            If oCapRHEstagiarioInfo.IsColumnNull(oCapRHEstagiarioInfo.ColumnNames.DtPrevTerm_CapRhEst) Then
                 objResultadoExec.AddMensagem("Data término do contrato é um campo obrigatório!")
                 objResultadoExec.Sucesso = False
             End If
