@@ -142,8 +142,11 @@ Partial Public Class GerCapacitacao
                 .AppendLine("                 ) AS Tab")
                 .AppendLine("       ) AS SalarioFunc")
                 .AppendLine("         ON SalarioFunc.NumCapRH_SalF = CapacitacaoRH.Num_CapRH")
-                ' This unfiltered join exists to expose Modalidade_CapRhACT for dataEfetivacao.
+                ' This join exposes Modalidade_CapRhACT for dataEfetivacao, limited to the agreement
+                ' that covers the event date.
                 .AppendLine("  LEFT JOIN CapRhAcordoContratoTrabalho On Num_CapRH = NumCapRh_CapRhACT")
+                .AppendLine(String.Format("       AND {0} BETWEEN CapRhAcordoContratoTrabalho.DataInicioAcordo_CapRhACT", MetodosGerais.FormatarDataBD(dataEvento, False)))
+                .AppendLine("       AND DATEADD(D,-1, COALESCE(CapRhAcordoContratoTrabalho.DataInterrupcao_CapRhACT, CapRhAcordoContratoTrabalho.DataCancelamento_CapRhACT, CapRhAcordoContratoTrabalho.DataFinalAcordo_CapRhACT))")
                 .AppendLine(" LEFT JOIN Pessoas AS pesEntQual")
                 .AppendLine("        ON pesEntQual.cod_pes = CapRHContratoTrabalho.CodPesEntQualificadora_CapRhCT")
                 .AppendLine(" LEFT JOIN Pessoas AS pesPrat")
