@@ -22,6 +22,10 @@ Partial Public Class GerCapacitacao
             Dim listaCpf As List(Of String) = cpf.Where(Function(c) Not String.IsNullOrWhiteSpace(c)) _
                                           .Select(Function(c) $"'{Strings.Replace(c, "'", "''")}'").ToList()
 
+            If listaCpf.Count = 0 Then
+                Return retorno
+            End If
+
             Dim datas As String = String.Join(",", listaCpf)
 
             sql.AppendLine("SELECT cpf_pes, MatFunc_CapRh, Num_CapRH FROM CapacitacaoRH")
