@@ -391,10 +391,10 @@ Partial Public Class GerCapacitacao
             ' Links a definitive vacation paid the month before a transfer starts and beginning in
             ' the transfer month. For example, paid 28/02, starting 05/03, transfer starting 10/03
             ' gives a row dated 01/02 with the destination company and site.
-            sql.AppendLine(String.Format("      LEFT JOIN CapRHTransferencia  ON {0} = DATEADD(mm, -1, {1} )", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("Ferias.DataPgto_Fer", False), ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("CapRHTransferencia.DataInicio_CapRhTra", False)))
+            sql.AppendLine(String.Format("      INNER JOIN CapRHTransferencia  ON {0} = DATEADD(mm, -1, {1} )", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("Ferias.DataPgto_Fer", False), ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("CapRHTransferencia.DataInicio_CapRhTra", False)))
             sql.AppendLine(String.Format("      AND {0} = {1} ", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("Ferias.DataInicio_Fer", False), ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("CapRHTransferencia.DataInicio_CapRhTra", False)))
-            ' All conditions sit in the ON clause of a LEFT JOIN, so every Ferias row is returned.
-            ' Rows without a matching transfer carry NULL company and site.
+            ' All conditions sit in the ON clause of an INNER JOIN, so only definitive Ferias rows
+            ' with a matching transfer are returned.
             sql.AppendLine("       AND Ferias.NumCapRH_Fer = CapRHTransferencia.NumCapRH_CapRhTra AND Ferias.FeriasDefinit_Fer = 1")
 
             Return sql.ToString()
