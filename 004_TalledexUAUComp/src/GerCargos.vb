@@ -206,7 +206,7 @@ Partial Public Class GerCargos
 
                 ' Only the first loaded row's Tipo_ped decides the message. If the position is on
                 ' several orders of mixed types, one message is reported for all of them.
-                If aprovacaoPedidoMaterial.GetColumn("Tipo_ped") = 8 Then
+                If Not IsDBNull(aprovacaoPedidoMaterial.GetColumn("Tipo_ped")) AndAlso aprovacaoPedidoMaterial.GetColumn("Tipo_ped") = 8 Then
                     resultado.AddMensagem("Aprovação de item da requisição de compra")
                 Else
                     resultado.AddMensagem("Aprovação de pedidos de material")
