@@ -328,7 +328,7 @@ Partial Public Class GerCat : Implements IDisposable
                                     resultado.AddMensagem("- A data de óbito não pode ser menor que a data de referência da CAT de origem!")
                                     resultado.Sucesso = False
                                     If String.IsNullOrEmpty(resultado.CampoValidado) Then
-                                        resultado.CampoValidado = infoCAT.ColumnNames.DataReferencia_cat
+                                        resultado.CampoValidado = infoCAT.ColumnNames.DataObito_cat
                                     End If
                                 End If
                             End If
