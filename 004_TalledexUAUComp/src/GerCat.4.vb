@@ -127,7 +127,7 @@ Partial Public Class GerCat
                     _Retorno.Sucesso = False
 
                     If String.IsNullOrEmpty(_Retorno.CampoValidado) Then
-                        _Retorno.CampoValidado = infoCAT.ColumnNames.HoraAcidente_cat
+                        _Retorno.CampoValidado = infoCAT.ColumnNames.HoraAtendAtestado_cat
                     End If
                 End If
 
