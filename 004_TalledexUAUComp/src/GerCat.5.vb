@@ -235,8 +235,9 @@ Partial Public Class GerCat
                 .AppendLine("                               AND DeParaESocial.CodESocial_dpes = TabCodigoESocial.CodESocial_tces )")
                 .AppendLine("	              CategoriaEsocial")
                 .AppendLine("	          ON CategoriaEsocial.Num_CapRH = CAT.NumCapRH_cat")
-                ' Only the pieces that parsed as Long above are placed in this list.
-                .AppendLine($"      WHERE CAT.Num_cat IN ({numerosCATsValidos})")
+                ' Only the pieces that parsed as Long above are placed in this list. With none,
+                ' the list holds NULL alone, which matches no row.
+                .AppendLine($"      WHERE CAT.Num_cat IN ({If(numerosCATsValidos = String.Empty, "NULL", numerosCATsValidos)})")
             End With
             ' The SQL is sent as plain text with no parameters.
             Return catRepositorio.LoadSqlRecordset(sSQL.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
