@@ -575,13 +575,15 @@ Public Class GerCategorias
             Dim strErro As String = ""
 
             For Each itemitemPedido As ItemPedidoValidacao In listaItemPedido
+                Dim falhou As Boolean = False
                 For Each insPlanejado As VinculoSi In itemitemPedido.ListaSiVinculada
                     strErro = validarCategorias(codEmpresa, codObra, insPlanejado.Categoria_Pl, itemitemPedido.InsumoItemPedido, insPlanejado.InsumoPl)
 
                     If strErro <> "" Then
                         itemitemPedido.ResultadoValidacao = False
-                        itemitemPedido.MensagemValidacao = strErro
-                    Else
+                        itemitemPedido.MensagemValidacao = If(falhou, itemitemPedido.MensagemValidacao & strErro, strErro)
+                        falhou = True
+                    ElseIf Not falhou Then
                         itemitemPedido.ResultadoValidacao = True
                         itemitemPedido.MensagemValidacao = strErro
                     End If
@@ -849,7 +851,9 @@ Public Class GerCategorias
         Try
             If dados.EOF = True Then Exit Sub 'gravarCategInsumosComposicaoExcel
 
-            sb.AppendLine(String.Format("INSERT INTO {0} (Codigo_cger, Desc_cger, AtInat_cger)", IIf(tipo = 1, "CategoriasDeInsumo", "CategoriasDeComposicao")))
+            Dim cabecalho As String = String.Format("INSERT INTO {0} (Codigo_cger, Desc_cger, AtInat_cger)", IIf(tipo = 1, "CategoriasDeInsumo", "CategoriasDeComposicao"))
+            Dim linhas As Integer = 0
+            sb.AppendLine(cabecalho)
             sb.AppendLine("VALUES")
 
             Do Until dados.EOF = True
@@ -861,7 +865,16 @@ Public Class GerCategorias
                     Continue Do
                 End If
 
+                If linhas = 1000 Then
+                    sb.Length = sb.Length - 3
+                    sb.AppendLine()
+                    sb.AppendLine(cabecalho)
+                    sb.AppendLine("VALUES")
+                    linhas = 0
+                End If
+
                 sb.AppendLine(String.Format("('{0}','{1}', 0),", Replace(cod, "'", "''"), Replace(desc, "'", "''")))
+                linhas += 1
                 dados.MoveNext()
             Loop
 
