@@ -285,9 +285,9 @@ Public Class GerCategoriasViabilidade
 
     ''' <summary>
     ''' Removes the category's links in four tables: subcategories, composition, movement types and
-    ''' products. It matches only rows where this category is on the parent side (the CodCatViab_*
-    ''' columns). A VincDesViab row that names it as CategVinc_vdv is not touched. The method
-    ''' returns True once all four passes finish; a failure surfaces as an exception, not as False.
+    ''' products. It matches rows where this category is on the parent side (the CodCatViab_*
+    ''' columns). VincDesViab rows that name it as CategVinc_vdv are removed as well. The method
+    ''' returns True once all passes finish; a failure surfaces as an exception, not as False.
     ''' </summary>
     Private Function ExcluirTodosVinculosDaCategoria(ByVal strCodigoCategoria As String) As Boolean
         Try
@@ -303,6 +303,17 @@ Public Class GerCategoriasViabilidade
                 While Not repVincCategViab.DefaultView.EOF
                     ' Each listed link is fetched again by its two-part key so that Delete
                     ' receives a complete Info object rather than a row of the listing query.
+                    ExcluirVinculoCategViab(RetornarCategViabilidadeVinc(repVincCategViab.DefaultView.Fields("CodCatViab_vdv").Value, repVincCategViab.DefaultView.Fields("CategVinc_vdv").Value))
+                    repVincCategViab.DefaultView.MoveNext()
+                End While
+            End If
+
+            ' Links where this category is the subcategory of another one.
+            repVincCategViab = New VincDesViab
+            repVincCategViab.Where.CategVinc_vdv.Value = strCodigoCategoria
+            repVincCategViab.Query.Load("AND")
+            If repVincCategViab.RowCount > 0 Then
+                While Not repVincCategViab.DefaultView.EOF
                     ExcluirVinculoCategViab(RetornarCategViabilidadeVinc(repVincCategViab.DefaultView.Fields("CodCatViab_vdv").Value, repVincCategViab.DefaultView.Fields("CategVinc_vdv").Value))
                     repVincCategViab.DefaultView.MoveNext()
                 End While
