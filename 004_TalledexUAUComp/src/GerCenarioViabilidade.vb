@@ -906,6 +906,7 @@ Public Class GerCenarioViabilidade
                 If calculoPermuta Then
                     .Query.AddResultColumn("Mes_VV")
                     .Query.AddResultExpression("COALESCE(SUM(valor_vv),0)", "Valor_VGV")
+                    .Query.AddGroupBy("Mes_VV")
                 Else
                     .Query.AddResultExpression("*")
                 End If
@@ -924,7 +925,6 @@ Public Class GerCenarioViabilidade
 
                 ' Only sales-pace rows whose unit has Tipo_UnE equal to 0 are included.
                 .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Tipo_UnE", System.Data.SqlDbType.Int, WhereParameter.Operand.EQUAL, 0)
-                .Query.AddGroupBy("Mes_VV")
                 .Query.Load()
 
             End With
@@ -958,7 +958,7 @@ Public Class GerCenarioViabilidade
             Dim repVelocidadeVenda As New VelocidadeVenda
             Dim lstValores As New List(Of Double)
 
-            repVelocidadeVenda = BuscarValoresVGV(codEmpresa, codEmpreend, numContEmpreend, numSet, codBloco)
+            repVelocidadeVenda = BuscarValoresVGV(codEmpresa, codEmpreend, numContEmpreend, numSet, codBloco, True)
 
             If repVelocidadeVenda.RowCount > 0 Then
                 For y = 1 To repVelocidadeVenda.RowCount
