@@ -35,13 +35,18 @@ Public Class GerCodigoReferencia
     ''' </summary>
     Function GravarTabelaDeCodigo(ListaCodigos As IList(Of DTOTabela), Usuario As String) As ResultadoExecucao
         Dim res As New ResultadoExecucao
+        Dim falhou As Boolean = False
         Try
             ' A blank user is recorded as "Suporte" in UsrAlt_tces.
             If String.IsNullOrEmpty(Usuario) Then Usuario = "Suporte"
             For Each cod As DTOTabela In ListaCodigos
                 'Valida o código
-                res = cod.RegistroValido()
-                If res.Sucesso Then
+                Dim resItem As ResultadoExecucao = cod.RegistroValido()
+                If Not falhou Then
+                    res = resItem
+                    falhou = Not resItem.Sucesso
+                End If
+                If resItem.Sucesso Then
                     'Nova instancia
                     codigoReferencia = New TabCodigoESocialInfo
                     'Preenche os campos
