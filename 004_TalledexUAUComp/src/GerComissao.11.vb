@@ -250,8 +250,8 @@ Partial Public Class GerComissao
             ' NULL, so callers never receive NULL in this column.
             _sql.AppendLine("    Vendas.Data_Ven, Cliente.cpf_pes As [CpfCliente_cpf_pes], CASE WHEN Vendas.StatusVenda Is NULL THEN 5 ELSE Vendas.StatusVenda END AS StatusVenda,")
             ' Identificador lists the sale's unit identifiers, each prefixed with ' | ' by FOR
-            ' XML PATH(''). STUFF(..., 2, 1, '') then deletes only the second character.
-            ' Example: units A1 and B2 give ' | A1 | B2', which becomes '  A1 | B2'.
+            ' XML PATH(''). STUFF(..., 1, 3, '') then deletes the leading separator.
+            ' Example: units A1 and B2 give ' | A1 | B2', which becomes 'A1 | B2'.
             _sql.AppendLine("    Identificador = STUFF(")
             _sql.AppendLine("    (")
             ' FOR XML PATH escapes XML characters, so an identifier containing & comes back as
@@ -276,7 +276,7 @@ Partial Public Class GerComissao
             _sql.AppendLine("        And IV.Obra_Itv = Vendas.Obra_Ven ")
             _sql.AppendLine("        And IV.NumVend_Itv = Vendas.Num_Ven ")
             _sql.AppendLine("             For Xml PATH('') ")
-            _sql.AppendLine("         ),  2, 1, '' ) ")
+            _sql.AppendLine("         ),  1, 3, '' ) ")
             _sql.AppendLine("From ControleComissao")
             _sql.AppendLine("    INNER Join Pessoas ON ControleComissao.CodPes_ctrc = Pessoas.cod_pes")
             _sql.AppendLine("    Left  Join Cargos ON ControleComissao.CodCargo_ctrc = Cargos.Cod_cad")
