@@ -136,7 +136,8 @@ Partial Public Class GerComissao
             sql.AppendLine("ControleComissao.nome_pes,")
             ' ValorTotalVenda can be grouped on because it holds a single value per seller.
             sql.AppendLine("ValorTotalVenda")
-            sql.AppendLine(") AS ValoresCorretores;")
+            sql.AppendLine(") AS ValoresCorretores")
+            sql.AppendLine("ORDER BY Posicao;")
 
             ' No parameters are passed, because every value is already written into the SQL
             ' text.
