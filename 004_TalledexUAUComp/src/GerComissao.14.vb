@@ -171,9 +171,9 @@ Partial Public Class GerComissao
 
                 If Trim(strDesc) <> "" Then
 
-                    ' The key uses the item's own NumComissao_ctrc, while the note text above
-                    ' shows the newly assigned numComissao.
-                    ComentEstatCom = item.Obra_ctrc & "-" & item.NumVend_ctrc & "-" & item.NumComissao_ctrc & "-" & item.CodPes_ctrc
+                    ' The key uses the newly assigned numComissao, the same number the note text
+                    ' above shows.
+                    ComentEstatCom = item.Obra_ctrc & "-" & item.NumVend_ctrc & "-" & numComissao & "-" & item.CodPes_ctrc
 
                     objGerAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, UCase("CTRLCOMISSAO " & ComentEstatCom), strDesc, Now, usrLogin, item.Empresa_ctrc, Nothing, GerAnexo.TipoSelecaoComentario.Grupo, Nothing)
 
@@ -518,7 +518,7 @@ Partial Public Class GerComissao
             strSQL.AppendLine("  INNER JOIN ComissaoUnidadePer ON ComissaoUnidadePer.EmpresaUnid_cup = UnidadePer.Empresa_unid ")
             strSQL.AppendLine("	AND ComissaoUnidadePer.ProdUnid_cup = UnidadePer.Prod_unid AND ComissaoUnidadePer.NumPerUnid_cup = UnidadePer.NumPer_unid ")
             strSQL.AppendLine("  INNER JOIN Empresas ON Empresas.Codigo_emp = UnidadePer.Empresa_unid ")
-            strSQL.AppendLine("  INNER JOIN Obras ON Obras.cod_obr = UnidadePer.Obra_unid ")
+            strSQL.AppendLine("  INNER JOIN Obras ON Obras.cod_obr = UnidadePer.Obra_unid AND Obras.Empresa_obr = UnidadePer.Empresa_unid ")
             strSQL.AppendLine("  INNER JOIN PrdSrv ON PrdSrv.NumProd_psc = UnidadePer.Prod_unid ")
             strSQL.AppendLine(String.Format(" WHERE ComissaoUnidadePer.NumCom_cup = {0}", NumCom))
             Return UnidadePer.LoadSqlRecordset(strSQL.ToString, Nothing, CommandTypeEnum.adCmdStoredProc)
