@@ -256,6 +256,7 @@ Partial Public Class GerComissao
 
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
