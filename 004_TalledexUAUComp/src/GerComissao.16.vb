@@ -338,7 +338,7 @@ Partial Public Class GerComissao
 
         Try
             sql.AppendLine("SELECT * FROM HierarquiaIntegrante ")
-            sql.AppendLine("INNER Join ComissaoDistribuicao ON ComissaoDistribuicao.NumCom_cob = HierarquiaIntegrante.CodHrq_hqi ")
+            sql.AppendLine("INNER Join ComissaoDistribuicao ON ComissaoDistribuicao.CodHrq_cob = HierarquiaIntegrante.CodHrq_hqi ")
             sql.AppendLine(String.Format("WHERE NumCom_cob = {0}", Codigo))
 
             Return comissao.LoadSqlRecordset(sql.ToString, Nothing, CommandTypeEnum.adCmdStoredProc).RecordCount
