@@ -23,7 +23,7 @@ Partial Public Class GerComissao
             stbSQL.AppendLine("       From Hierarquia")
 
             objRec = objControleComissao.ExecuteSql(stbSQL.ToString)
-            If Not objRec.EOF Then
+            If Not objRec.EOF AndAlso Not IsDBNull(objRec.Fields("max").Value) Then
                 iCod = objRec.Fields("max").Value + 1
             Else
                 iCod = 1
@@ -365,7 +365,7 @@ Partial Public Class GerComissao
             If IsNothing(faixaInicial) Then
                 stbSQL.AppendLine("NULL, NULL,")
             Else
-                stbSQL.AppendLine(String.Format("{0}, {1},", faixaInicial, faixaFinal))
+                stbSQL.AppendLine(String.Format("{0}, {1},", faixaInicial, If(faixaFinal.HasValue, CStr(faixaFinal.GetValueOrDefault()), "NULL")))
             End If
             stbSQL.AppendLine(String.Format("{0},", excep))
             stbSQL.AppendLine(String.Format("{0}", bloquearBonificacao))
@@ -427,7 +427,7 @@ Partial Public Class GerComissao
                 stbSQL.AppendLine("      FaixaFinal_com = NULL, ")
             Else
                 stbSQL.AppendLine(String.Format("      FaixaInicial_com = {0}, ", faixaInicial))
-                stbSQL.AppendLine(String.Format("      FaixaFinal_com = {0}, ", faixaFinal))
+                stbSQL.AppendLine(String.Format("      FaixaFinal_com = {0}, ", If(faixaFinal.HasValue, CStr(faixaFinal.GetValueOrDefault()), "NULL")))
             End If
             ' This is the only SET item without a trailing comma, so it must stay last before
             ' WHERE.
