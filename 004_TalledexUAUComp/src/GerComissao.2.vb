@@ -118,14 +118,14 @@ Partial Public Class GerComissao
 
                 If blnInicio = True Then
 
-                    strSql = "SELECT ISNULL(CASE  " &
+                    strSql = "SELECT ISNULL(SUM(CASE  " &
                          "WHEN Comissaodistribuicao.Tipo_cob = 0 " &
-                                            "THEN SUM(Comissaodistribuicao.Valor_cob) " &
-                                        " END, 0) AS TotComissaoPercentual, " &
-                                        "ISNULL(CASE  " &
+                                            "THEN Comissaodistribuicao.Valor_cob " &
+                                        " END), 0) AS TotComissaoPercentual, " &
+                                        "ISNULL(SUM(CASE  " &
                                         "WHEN Comissaodistribuicao.Tipo_cob = 1 " &
-                                            "THEN SUM(Comissaodistribuicao.Valor_cob) " &
-                                        " END, 0) AS TotComissaoValor  " &
+                                            "THEN Comissaodistribuicao.Valor_cob " &
+                                        " END), 0) AS TotComissaoValor  " &
                                         "FROM   Comissao  " &
                                         "INNER JOIN Comissaodistribuicao     " &
                                         "ON  Comissaodistribuicao.NumCom_cob = Comissao.Num_com  " &
@@ -141,7 +141,7 @@ Partial Public Class GerComissao
                         strSql += " AND (HierarquiaEstrutura.NumNivel_hqe < (SELECT COALESCE(MAX(NumNivel_hqe), 0) FROM HierarquiaEstrutura WHERE CodHrq_hqe = " & lngCodHrq & "))"
                     End If
 
-                    strSql += " GROUP BY Comissaodistribuicao.Tipo_cob"
+                    strSql += " HAVING COUNT(*) > 0"
 
                     Dim obj3 As New ComissaoObra
                     Dim rst3 As New UAUADODB.Recordset
