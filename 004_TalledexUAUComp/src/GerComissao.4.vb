@@ -100,7 +100,7 @@ Partial Public Class GerComissao
                 Return ObtenhaNumeroNovoAdiantamento()
             End If
         Catch ex As Exception
-            Throw New Exception()
+            Throw
         End Try
 
     End Function
