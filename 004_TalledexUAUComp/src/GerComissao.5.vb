@@ -43,6 +43,7 @@ Partial Public Class GerComissao
                 vetor2 = Vetor(i).Split("|")
                 codEmpresa = vetor2(0)
                 codObra = vetor2(1)
+                strCodVenda = String.Empty
 
                 ' A third part selects a single sale, replaced by the original sale number
                 ' taken from its history. Only then is the query filtered by sale.
