@@ -120,9 +120,9 @@ Partial Public Class GerComissao
             ' otherwise.
             sqlControleComiss.Append(" SET NumDoc_Com = 'CTRLCOMISSAO ")
             sqlControleComiss.Append(Replace(If(CamposAlteracao.Contains("Obra_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("Obra_ctrc")), ControleComiss.Obra_ctrc), "'", "''") & "-")
-            sqlControleComiss.Append(If(CamposAlteracao.Contains("NumVend_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumVend_ctrc")), ControleComiss.NumVend_ctrc) & "-")
-            sqlControleComiss.Append(If(CamposAlteracao.Contains("NumComissao_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumComissao_ctrc")), ControleComiss.NumComissao_ctrc) & "-")
-            sqlControleComiss.Append(If(CamposAlteracao.Contains("CodPes_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("CodPes_ctrc")), ControleComiss.CodPes_ctrc))
+            sqlControleComiss.Append(Replace(CStr(If(CamposAlteracao.Contains("NumVend_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumVend_ctrc")), ControleComiss.NumVend_ctrc)), "'", "''") & "-")
+            sqlControleComiss.Append(Replace(CStr(If(CamposAlteracao.Contains("NumComissao_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumComissao_ctrc")), ControleComiss.NumComissao_ctrc)), "'", "''") & "-")
+            sqlControleComiss.Append(Replace(CStr(If(CamposAlteracao.Contains("CodPes_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("CodPes_ctrc")), ControleComiss.CodPes_ctrc)), "'", "''"))
 
             sqlControleComiss.Append("'")
             ' The WHERE clause must use the old key, so this statement has to be built before the
@@ -462,6 +462,12 @@ Partial Public Class GerComissao
         Dim daoComiss As New Repositorio.ControleComissao
 
         Try
+            'verifica as comissões que estão vinculadas a esse processo de pagamento
+            daoComiss.Where.EmpresaProc_ctrc.Value = empresaProc
+            daoComiss.Where.ObraProc_ctrc.Value = obraProc
+            daoComiss.Where.NumProc_ctrc.Value = numProcesso
+            daoComiss.Query.Load()
+
             ' The Using block disposes this repository once the update has run.
             Using dao As New Repositorio.ControleComissao
 
@@ -484,12 +490,6 @@ Partial Public Class GerComissao
                     dao.ExecuteSql(.ToString)
                 End With
             End Using
-
-            'verifica as comissões que estão vinculadas a esse processo de pagamento
-            daoComiss.Where.EmpresaProc_ctrc.Value = empresaProc
-            daoComiss.Where.ObraProc_ctrc.Value = obraProc
-            daoComiss.Where.NumProc_ctrc.Value = numProcesso
-            daoComiss.Query.Load()
 
             While Not daoComiss.DefaultView.EOF
                 GravarComentarioRecalculoComissao(usuarioLogado, empresaProc, obraProc, _
