@@ -151,6 +151,7 @@ Partial Public Class GerComissao
                             .Append($"    AND ObraProc_ctrc = '{obraProc?.Replace("'", "''")}'")
                             .Append($"    AND NumProc_ctrc = {CInt(numProcesso)}")
                             .Append($"    AND NumVend_ctrc = {ControleComissao.NumVend_ctrc}")
+                            .Append($"    AND CodPes_ctrc = {ControleComissao.CodPes_ctrc}")
                             .Append($"    AND NumComissao_ctrc = {ControleComissao.NumComissao_ctrc}")
 
                             ControleComissao.ExecuteSql(.ToString)
