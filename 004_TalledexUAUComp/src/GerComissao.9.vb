@@ -460,7 +460,7 @@ Partial Public Class GerComissao
             builder.AppendLine("    Select EmpresaProcPar_adc As Empresa, ObraProcParc_adc As Obra, NumVen_adc As Venda, NumProcPar_adc, CodPes_adc As Codigo, ")
             ' The remaining advance is the advance value minus everything already linked to
             ' commissions. For example, 1000 with links of 300 and 200 gives 500.
-            builder.AppendLine("        Pessoas.nome_pes As Nome, (Valor_adc - ValorVinculado_vac) As Valor, ClienteVenda.nome_pes As NomeCliente, ClienteVenda.cod_pes As CodigoCliente, ")
+            builder.AppendLine("        Pessoas.nome_pes As Nome, (Valor_adc - ISNULL(ValorVinculado_vac, 0)) As Valor, ClienteVenda.nome_pes As NomeCliente, ClienteVenda.cod_pes As CodigoCliente, ")
             builder.AppendLine("        AdiantamentoComissao.Data_adc As DataPrevista, AdiantamentoComissao.Data_adc As DataPagamento, 'DÉBITO' AS Tipo, ")
             builder.AppendLine("        'ADIANTAMENTO' AS Origem, 0.0 AS Saldo, NULL AS MotivoCancelamento, 2 AS TipoLancamento, Empresas.Desc_emp AS DescricaoEmpresa, Obras.descr_obr" & vbTab & "AS DescricaoObra, ")
             ' Concatenates the identifiers of the sale's units with " | " separators. The UNION
@@ -519,7 +519,7 @@ Partial Public Class GerComissao
                 End If
             ElseIf Not IsNothing(dataFim) Then
                 If saldo Then
-                    builder.AppendLine(String.Format("    AND ( AdiantamentoComissao.Data_adc < {0} OR AdiantamentoComissao.Data_adc IS NULL) ", MetodosGerais.FormatarDataBD(dataInicio.Value, False)))
+                    builder.AppendLine(String.Format("    AND ( AdiantamentoComissao.Data_adc < {0} OR AdiantamentoComissao.Data_adc IS NULL) ", MetodosGerais.FormatarDataBD(dataFim.Value, False)))
                 Else
                     ' This is strictly before dataFim, so an advance dated on dataFim is left out.
                     builder.AppendLine(String.Format("    AND ( AdiantamentoComissao.Data_adc < {0} ) ", MetodosGerais.FormatarDataBD(dataFim.Value, False)))
