@@ -97,6 +97,7 @@ Partial Public Class GerComissao
             ' Keeps only entries that parse as integers, so only numeric codes reach the IN list.
             ' Surrounding spaces are accepted by TryParse.
             Dim empresasSql As String = String.Join(",", If(Empresas, "").Split(","c).Where(Function(codigo) Integer.TryParse(codigo, Nothing)))
+            If empresasSql = "" Then empresasSql = "NULL"
 
             strSql.AppendLine("SELECT * FROM ConfigEmpresas ")
             strSql.AppendLine(String.Format("WHERE Configuracao_cfg = '{0}' AND CodEmp_cfg IN ({1}) ", If(configuracao, "").Replace("'", "''"), empresasSql))
