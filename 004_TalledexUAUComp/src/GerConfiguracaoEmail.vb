@@ -939,7 +939,7 @@ Public Class GerConfiguracaoEmail
             strSql = " UPDATE ConfigPadraoEmail " &
                      " SET CorpoEmailPadrao_cpe = '' " &
                          " WHERE  TipoEmail_cpe = 6 " &
-                         " AND CorpoEmailPadrao_cpe like '%[[horas]]%'"
+                         " AND CorpoEmailPadrao_cpe like '%[[]horas]%'"
 
             SqlClient.ExecuteSql(strSql)
 
