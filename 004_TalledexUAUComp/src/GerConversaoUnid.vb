@@ -393,6 +393,7 @@ Public Class GerConversaoUnid
                             ' both directions. Advancing i here, plus at the end of the loop,
                             ' skips the consumed entry. Example: [CX, UN, KG] pairs CX↔UN, then KG
                             ' is paired with both.
+                            If i < tamanho AndAlso CStr(infoConvUnidEsp(i + 1).CodIns_cue) = CStr(infoConvUnidEsp(i).CodIns_cue) Then
                             unidadeOrigemInserida = infoConvUnidEsp(i).UnidOrigem_cue
                             i += 1
 
@@ -409,6 +410,9 @@ Public Class GerConversaoUnid
                             unidInfo.CodIns_cue = infoConvUnidEsp(i).CodIns_cue
                             unidInfo.QuemCad_cue = infoConvUnidEsp(i).QuemCad_cue
                             GravarConversaoUnidEspecifica(unidInfo)
+                            Else
+                                mensagemAlerta &= "A tabela de conversão ainda não possui registros. Para iniciar a tabela são necessários pelo menos duas unidades." & vbNewLine & "Por favor, selecione As duas unidades desejadas." & vbNewLine & vbNewLine
+                            End If
                         End If
 
                         TranMgr.CommitTransaction()
