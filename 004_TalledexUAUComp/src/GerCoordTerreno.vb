@@ -58,9 +58,9 @@ Public Class GerCoordTerreno
             Next
             Return True
         Catch ex As Exception
-            ' Any failure is reported as False rather than thrown, so rows deleted before the
-            ' failure stay deleted.
-            Return False
+            ' Any failure is thrown to the caller; rows deleted before the failure stay
+            ' deleted.
+            Throw
         End Try
     End Function
 
@@ -95,8 +95,7 @@ Public Class GerCoordTerreno
             If dtListaCoordenadas.Rows.Count > 0 Then
 
                 If ListaCoordTerrenoInfo.Count = 0 Then
-                    ' An empty new list clears the plot. Success is reported only through the
-                    ' returned flag.
+                    ' An empty new list clears the plot. A failure is thrown to the caller.
                     resultadoExecucao.Sucesso = ExcluirListaCoordenadas(dtListaCoordenadas)
                     Return resultadoExecucao
                 End If
