@@ -182,7 +182,7 @@ Partial Public Class GerCotacao
 								) DadosObservacaoFaturamento WHERE DadosObservacaoFaturamento.OrigemObservacao = coc.TipoEndPgto_coc 
 							)  DadosObservacaoFaturamento       
                     WHERE CotacaoForn.CodForn_cotForn IN ({0})
-                    ORDER BY Data_cot DESC, Num_cot DESC ", String.Join(",", codigosValidos))
+                    ORDER BY Data_cot DESC, Num_cot DESC ", If(codigosValidos.Count = 0, "NULL", String.Join(",", codigosValidos)))
 
 
                dados.loadDefaultView(tabelaCotacoes)
