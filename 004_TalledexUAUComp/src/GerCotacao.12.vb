@@ -458,7 +458,15 @@ Partial Public Class GerCotacao
                             ' The recursive call takes the non-grouped branch, which deletes,
                             ' generates deliveries and inserts for this quotation alone. That
                             ' branch does not read the interval argument.
-                            GravarParcelasDaCotacao(listaDeParcelasCalculada.ToArray, False, Nothing, loginUsuario)
+                            Dim resultadoCotacao As ResultadoExecucao = GravarParcelasDaCotacao(listaDeParcelasCalculada.ToArray, False, Nothing, loginUsuario)
+
+                            If Not resultadoCotacao.Sucesso Then
+
+                                tr.RollbackTransaction()
+
+                                Return resultadoCotacao
+
+                            End If
 
 
                         End If
