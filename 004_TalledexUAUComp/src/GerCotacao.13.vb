@@ -25,7 +25,6 @@ Partial Public Class GerCotacao
         Dim _CotacaoFornInfo As New CotacaoFornInfo
         Try
             resultado.Sucesso = True
-            resultado.AddMensagem("Staus da cotação foi alterado!")
             _Cotacao = Me.ConsultarCotacoesEspecificaPorFornecedorEmpresaCotacaoGeralouEspecifica(codigoFornecedor, codigoEmpresa, numeroCotacaoGeralOuEspecifica)
             ' If no quote is found, nothing is updated and Sucesso is set to False.
             If _Cotacao.RowCount = 0 Then
@@ -46,6 +45,7 @@ Partial Public Class GerCotacao
                 ' Without MoveNext the view never reaches EOF and the loop does not end.
                 _Cotacao.DefaultView.MoveNext()
             End While
+            resultado.AddMensagem("Staus da cotação foi alterado!")
             Return resultado
         Catch ex As System.Exception
             Throw
