@@ -386,7 +386,7 @@ Partial Public Class GerCotacao
             Dim codigoMenorFornecedor As Integer
 
             If preencherListaInsumosSelecionados Then
-                ReDim ListaInsumosComFornecedoresEscolhidos(insumos.Length)
+                ReDim ListaInsumosComFornecedoresEscolhidos(insumos.Length - 1)
             End If
 
             ' Flags are cleared first so that FreteUtilizado reflects only the choices of this
@@ -426,9 +426,9 @@ Partial Public Class GerCotacao
                         End If
                     Next
 
-                    ' Freight is added to every item taken from a supplier, not once per supplier.
-                    ' With items of totals 100 and 50 and freight 10, that supplier scores 110 and
-                    ' 60, so the run total is 170.
+                    ' valorFrete reads 0 once FreteUtilizado is set, so freight counts only on the
+                    ' first item taken from a supplier. With items of totals 100 and 50 and freight
+                    ' 10, that supplier scores 110 and 50, so the run total is 160.
                     valorMelhorCompra = valorMelhorCompra + menorValor
                     fornecedores(fornecedorComMelhorPrecoPorInsumo).FreteUtilizado = True
 
