@@ -53,8 +53,11 @@ Partial Public Class GerCotacao
 
             Dim codigoValido As Long
             ' Keeps only entries that parse as Long, trimmed. "1, 2,abc,,3" becomes "1,2,3". A
-            ' Nothing argument, or one with no numeric entry, yields an empty list.
+            ' Nothing argument, or one with no numeric entry, yields "NULL", which matches no company.
             Dim codigosEmpresasValidos As String = String.Join(",", If(codigoEmpresas, "").Split(","c).Where(Function(codigo) Long.TryParse(codigo, codigoValido)).Select(Function(codigo) codigo.Trim()))
+            If codigosEmpresasValidos = "" Then
+                codigosEmpresasValidos = "NULL"
+            End If
 
             Dim objGerConfiguracoesUAU As New GerConfiguracoesUAU()
             Dim valorParametro As String = objGerConfiguracoesUAU.ConsultarConfigGerais("ConfGeral", "WCodigoEmpresaTalledex", "-1")
@@ -376,8 +379,8 @@ Partial Public Class GerCotacao
                         'consultando valor total do insumo
                         Dim codigoInsumoAnalisado = insumos(sequenciaAtual).CodigoInsumo 'como insumos já foi populada com os valores dos fornecedores, todos os insumos possuem preço
 
-                        ' valorFrete is added again for every insumo summed. Totals of 100, 50 and
-                        ' 30 with a freight of 10 give 210.
+                        ' valorFrete reads 0 once FreteUtilizado is set, so it is added only to the
+                        ' first insumo summed. Totals of 100, 50 and 30 with a freight of 10 give 190.
                         valorInsumoANalisado = fornecedores(indiceAuxiliar).consultarInsumo(codigoInsumoAnalisado).Total + fornecedores(indiceAuxiliar).valorFrete
 
                         valorInsumoANalisado = fornecedores(indiceAuxiliar).consultarInsumo(codigoInsumoAnalisado).Total + fornecedores(indiceAuxiliar).valorFrete
