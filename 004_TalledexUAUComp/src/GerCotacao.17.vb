@@ -351,7 +351,7 @@ Partial Public Class GerCotacao
 
             Dim listaInsumosFornec0 As InsumoMapaCot() = fornecedores(0).listaInsumos
 
-            ReDim ListaInsumosComFornecedoresEscolhidos(listaInsumosFornec0.Length)
+            ReDim ListaInsumosComFornecedoresEscolhidos(listaInsumosFornec0.Length - 1)
 
 
             For iThisItem = 0 To listaInsumosFornec0.Length - 1
@@ -459,8 +459,8 @@ Partial Public Class GerCotacao
                 _cotacao.DefaultView.MoveFirst()
             End If
 
-            ' Drops the trailing comma. An empty list stays empty.
-            If listaItensCotPrecoMeta <> "" Then listaItensCotPrecoMeta = Mid(listaItensCotPrecoMeta, 1, Len(listaItensCotPrecoMeta) - 1)
+            ' Drops the trailing comma when rows were added. An empty list stays empty.
+            If _cotacao.RowCount > 0 AndAlso listaItensCotPrecoMeta <> "" Then listaItensCotPrecoMeta = Mid(listaItensCotPrecoMeta, 1, Len(listaItensCotPrecoMeta) - 1)
 
             Return _cotacao
 
