@@ -47,6 +47,8 @@ Partial Public Class GerCotacao
                         oPrecoMeta = GerCotacao.ConsultaPrecoMetaPorTipoInsumoUnidade(1, oCotacao.GetColumn("Unid_PrecoMeta"), oCotacao.GetColumn("Insumo_PrecoMeta"), PrecoMetaEmpresa, PrecoMetaObra, "", "")
                     ElseIf (PrecoMetaUF <> "" And PrecoMetaPaís <> "") Then
                         oPrecoMeta = GerCotacao.ConsultaPrecoMetaPorTipoInsumoUnidade(0, oCotacao.GetColumn("Unid_PrecoMeta"), oCotacao.GetColumn("Insumo_PrecoMeta"), 0, "", PrecoMetaUF, PrecoMetaPaís)
+                    Else
+                        oPrecoMeta = Nothing
                     End If
 
                     If Not IsNothing(oPrecoMeta) AndAlso Not IsNothing(oPrecoMeta.DefaultView) AndAlso Not oPrecoMeta.DefaultView.EOF Then
@@ -103,6 +105,8 @@ Partial Public Class GerCotacao
                         oPrecoMeta = GerCotacao.ConsultaPrecoMetaPorTipoInsumoUnidade(1, oCotacao.GetColumn("Unid_PrecoMeta"), oCotacao.GetColumn("Insumo_PrecoMeta"), PrecoMetaEmpresa, PrecoMetaObra, "", "")
                     ElseIf (PrecoMetaUF <> "" And PrecoMetaPais <> "") Then
                         oPrecoMeta = GerCotacao.ConsultaPrecoMetaPorTipoInsumoUnidade(0, oCotacao.GetColumn("Unid_PrecoMeta"), oCotacao.GetColumn("Insumo_PrecoMeta"), 0, "", PrecoMetaUF, PrecoMetaPais)
+                    Else
+                        oPrecoMeta = Nothing
                     End If
 
                     oItensCotPrecoMeta = New Talledex.UAU.Repositorio.ItensCotPrecoMeta
@@ -166,8 +170,8 @@ Partial Public Class GerCotacao
             records = Simulcao.LoadSqlRecordset(QueryListaSimulcacao, Nothing, CommandTypeEnum.adCmdText)
             Do Until records.EOF
                 ' A null company or quote becomes 0 and is still queried.
-                Dim Empresa As Short = IIf(IsDBNull(records.Fields("Empresa").Value), 0, Convert.ToInt16(records.Fields("Empresa").Value))
-                Dim NumCotacao As Integer = IIf(IsDBNull(records.Fields("Cotacao").Value), 0, Convert.ToInt32(records.Fields("Cotacao").Value))
+                Dim Empresa As Short = If(IsDBNull(records.Fields("Empresa").Value), 0S, Convert.ToInt16(records.Fields("Empresa").Value))
+                Dim NumCotacao As Integer = If(IsDBNull(records.Fields("Cotacao").Value), 0, Convert.ToInt32(records.Fields("Cotacao").Value))
 
                 ' Each quote is queried as a single quote (flag 0) with -1 as the general quote
                 ' number.
