@@ -122,7 +122,7 @@ Partial Public Class GerCotacao
 
                If listaCotacao.Count > 0 Then
                    listaCotacao = (From item In listaCotacao
-                                  Order By item.Row).ToList
+                                  Order By item.DataCotacao Descending).ToList
 
                    ds = (New DataSetConverter).ListToDataSet(Of CotacaoDTO)(listaCotacao)
 
@@ -398,6 +398,7 @@ Partial Public Class GerCotacao
                .AppendLine("   WHEN Tipo_cot = 10 THEN 'Cotação serviço regularização'")
                .AppendLine("   WHEN Tipo_cot = 11 THEN 'Cotação serviço complemento'")
                .AppendLine("   WHEN Tipo_cot = 12 THEN 'Cotação serviço adiant. contrato'")
+               .AppendLine("   WHEN Tipo_cot = 13 THEN 'Contrato de serviço'")
                .AppendLine(" END AS Tipo")
            End With
 
