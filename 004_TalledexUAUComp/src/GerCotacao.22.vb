@@ -413,7 +413,7 @@ Partial Public Class GerCotacao
                 .AppendLine("                      ), ")
                 .AppendLine("                      0 ")
                 .AppendLine("                  ) AS ValorTransp")
-                ' The LEFT JOIN of Transporte makes one row per matching freight row for each
+                ' The LEFT JOIN of the distinct Transporte keys makes at most one row for each
                 ' item. Every row takes part in the SUM aggregates above.
                 .AppendLine("           FROM   ItensSimulados is1 ")
                 .AppendLine("                  INNER JOIN Simulacoes s ")
@@ -433,7 +433,7 @@ Partial Public Class GerCotacao
                 .AppendLine("                       AND is1.CodIns_Sim = di.CodIns_dic ")
                 .AppendLine("                       AND is1.Condicao_Sim = di.CondPag_dic ")
                 .AppendLine("                       AND is1.CodForn_Sim = di.CodForn_dic ")
-                .AppendLine("                  LEFT JOIN Transporte t ")
+                .AppendLine("                  LEFT JOIN (SELECT DISTINCT Empresa_Trans, Numcot_trans, CodForn_trans FROM Transporte) t ")
                 .AppendLine("                       ON  t.Empresa_Trans = is1.Empresa_sim ")
                 .AppendLine("                       AND t.Numcot_trans = is1.cotacao_sim ")
                 .AppendLine("                       AND t.CodForn_trans = is1.CodForn_Sim ")
@@ -488,13 +488,11 @@ Partial Public Class GerCotacao
                             "                                                          ON  DescCotacao.Empresa_DescCot = Cotacao.Empresa_cot " & vbNewLine &
                             "                                                          AND DescCotacao.NumCot_DescCot = Cotacao.Num_cot " & vbNewLine &
                             "                                              WHERE " & vbNewLine &
-                            "                                                     Cotacao.Num_cot = " & codCotacao & vbNewLine &
-                            "                                                     AND Cotacao.Empresa_cot = " & codEmpresa & vbNewLine &
+                            "                                                     " & If(seCotacaoGeral, "Cotacao.NumCotG_cot = " & codCotacao, "Cotacao.Num_cot = " & codCotacao & vbNewLine & "                                                     AND Cotacao.Empresa_cot = " & codEmpresa) & vbNewLine &
                             "                                                     AND DescCotacao.NumSim_DescCot = " & NumSimulacao & vbNewLine &
                             "                                                     AND DescCotacao.CodForn_DescCot = iss.CodForn_SimServ" & vbNewLine &
                             "                                              GROUP BY " & vbNewLine &
-                            "                                                     Cotacao.Num_cot, " & vbNewLine &
-                            "                                                     Cotacao.Empresa_cot" & vbNewLine &
+                            "                                                     " & If(seCotacaoGeral, "Cotacao.NumCotG_cot", "Cotacao.Num_cot, " & vbNewLine & "                                                     Cotacao.Empresa_cot") & vbNewLine &
                             "                                          ), 0) AS Desconto, ")
                 .AppendLine("    COALESCE( " & vbNewLine &
                             "                                          ( " & vbNewLine &
@@ -522,8 +520,7 @@ Partial Public Class GerCotacao
                             "                                                          ON  EmpTransp.NumEmpresa = Simulacoes.Empresa_sml " & vbNewLine &
                             "                                                          AND EmpTransp.NumCotacao = Simulacoes.NumCot_sml " & vbNewLine &
                             "                                              WHERE " & vbNewLine &
-                            "                                                 Simulacoes.NumCot_sml = " & codCotacao & vbNewLine &
-                            "                                                 AND Simulacoes.Empresa_sml = " & codEmpresa & vbNewLine &
+                            "                                                 " & If(seCotacaoGeral, "Simulacoes.NumCotG_sml = " & codCotacao, "Simulacoes.NumCot_sml = " & codCotacao & vbNewLine & "                                                 AND Simulacoes.Empresa_sml = " & codEmpresa) & vbNewLine &
                             "                                                     AND Simulacoes.Numero_Sml = " & NumSimulacao & vbNewLine &
                             StrDup(8, vbTab) & "                     AND Transporte.CondPag_trans = s.NumCond_Sml" & vbNewLine &
                             "                                                     AND EXISTS ( " & vbNewLine &
@@ -536,8 +533,7 @@ Partial Public Class GerCotacao
                             StrDup(12, vbTab) & "                    AND ItensSimuladosServ.Condicao_SimServ = Simulacoes.NumCond_Sml" & vbNewLine &
                             "                                                         ) " & vbNewLine &
                             "                                              GROUP BY " & vbNewLine &
-                            "                                                 Simulacoes.NumCot_sml, " & vbNewLine &
-                            "                                                 Simulacoes.Empresa_sml" & vbNewLine &
+                            "                                                 " & If(seCotacaoGeral, "Simulacoes.NumCotG_sml", "Simulacoes.NumCot_sml, " & vbNewLine & "                                                 Simulacoes.Empresa_sml") & vbNewLine &
                             "                                          ), " & vbNewLine &
                             "                                          0 " & vbNewLine &
                             "                                      ) AS ValorTransp, ")
