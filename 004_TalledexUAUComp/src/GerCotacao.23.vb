@@ -373,15 +373,21 @@ Partial Public Class GerCotacao
                 ' company.
                 .AppendLine("       INNER JOIN Empresas e ON e.Codigo_emp = c.Empresa_cot ")
                 ' APPLY yields one row per item even with no freight, because ISNULL gives 0, so
-                ' items are never dropped. Freight is matched per supplier and payment condition
-                ' of the item.
+                ' items are never dropped. Freight is summed over the supplier and payment
+                ' condition pairs that have items in this simulation for the item's company and
+                ' quote.
                 .AppendLine(" OUTER APPLY (SELECT
 						                        ROUND(ISNULL(SUM(Valor_trans), 0), 2) AS ValorTransporte
 					                        FROM Transporte
 					                        WHERE Transporte.Empresa_Trans = iss.Empresa_SimServ
 		                                    AND Transporte.Numcot_trans = iss.Cotacao_SimServ
-		                                    AND Transporte.CondPag_trans = iss.Condicao_SimServ
-		                                    AND Transporte.CodForn_trans = iss.CodForn_SimServ
+		                                    AND EXISTS (SELECT 1
+		                                                FROM ItensSimuladosServ iss2
+		                                                WHERE iss2.Empresa_SimServ = iss.Empresa_SimServ
+		                                                AND iss2.Cotacao_SimServ = iss.Cotacao_SimServ
+		                                                AND iss2.NumSimu_SimServ = iss.NumSimu_SimServ
+		                                                AND iss2.CodForn_SimServ = Transporte.CodForn_trans
+		                                                AND iss2.Condicao_SimServ = Transporte.CondPag_trans)
 				                        ) AS Transporte ") 'SE REMOVER A JUNÇÃO COM Transporte PRECISA ALTERAR NO APP TAMBÉM
                 .AppendLine("WHERE  ")
                 If seCotacaoGeral Then
@@ -395,8 +401,8 @@ Partial Public Class GerCotacao
                 .AppendLine("       iss.Empresa_SimServ, ")
                 .AppendLine("       e.Desc_emp, ")
                 ' ValorTransporte and Desconto_Sml must be grouped because they are not
-                ' aggregated. Items of one company whose freight values differ come out as
-                ' separate rows.
+                ' aggregated. Every item of one company and quote carries the same freight, so
+                ' this adds no rows.
                 .AppendLine("       iss.Cotacao_SimServ, Transporte.ValorTransporte, s.Desconto_Sml ")
                 If Not semOrderBy Then
                     .AppendLine("ORDER BY ")
