@@ -191,8 +191,8 @@ Partial Public Class GerCotacao
 
     Public Function ObterItensCotacao(ByVal empresa As Integer, ByVal cotacao As Integer, tipoCotacao As Byte) As UAUADODB.Recordset
         Try
-            ' For example, company 5 and quotation 120 give the key "5|120".
-            Dim cacheKey As String = $"{empresa}|{cotacao}"
+            ' For example, company 5, quotation 120 and type 1 give the key "5|120|1".
+            Dim cacheKey As String = $"{empresa}|{cotacao}|{tipoCotacao}"
 
             ' On a hit the stored recordset is returned without querying again, so rows written
             ' since the first load are not seen here.
