@@ -408,6 +408,7 @@ Partial Public Class GerCotacao
                 .Query.DeleteFromQuery()
 
             End With
+            resultado.Sucesso = True
             Return resultado
         Catch ex As Exception
             Throw
