@@ -292,12 +292,12 @@ Partial Public Class GerCotacao
                     Else
 
 
-                        ' Quantity here is the summed Qtde_pedsi of the whole order under the same
-                        ' filters (TipoConsulta 1), not this row's own quantity.
+                        ' Quantity here is this row's own Qtde_pedsi. The order query under the same
+                        ' filters (TipoConsulta 1) only tells whether the order has any quantity.
                         ItemPedSI2 = ConsultarPedidosPelaSi(1, TipoUtilizaPL, Empresa, Obra, ProdutoPl, ContratoPl, ItemPl, ServicoPl, InsumoPl, MesPl, ItemPedSI.DefaultView.Fields("NumPedido_pedsi").Value)
 
                         If ItemPedSI2.DefaultView.RecordCount > 0 Then
-                            Quantidade = CDec(ItemPedSI2.DefaultView.Fields("Qtde_pedsi").Value)
+                            Quantidade = CDec(ItemPedSI.DefaultView.Fields("Qtde_pedsi").Value)
                         Else
                             ' An order with no summed quantity adds nothing to the total. In item
                             ' mode it still produces a row worth 0.
