@@ -458,7 +458,7 @@ Partial Public Class GerCotacao
 
             ' Rows equal on every grouped column, quantity included, collapse into one and are
             ' summed once.
-            sSQL &= " GROUP BY ItemPedSI.Empresa_pedsi, ItemPedSI.Obra_pedsi, ItemPedSI.Insumo_pedsi, ItemPedSI.NumPedido_pedsi, UnidPL_cu "
+            sSQL &= " GROUP BY ItemPedSI.Empresa_pedsi, ItemPedSI.Obra_pedsi, ItemPedSI.Insumo_pedsi, ItemPedSI.NumPedido_pedsi, ItemPedSI.ItemPed_pedsi, UnidPL_cu "
             sSQL &= ", Unid_temp, Qtde_pedsi, COALESCE(Fator_cu,1) "
 
             Dim rsPedidoSC As New Recordset
