@@ -83,7 +83,7 @@ Partial Public Class GerCotacao
             End If
             ' Every non-aggregated column used in the SELECT, Qtde_pedsi included, must appear in
             ' this grouping for the query to run.
-            strSQL.AppendLine("GROUP BY ItemPedSI.PlMes_pedsi, ItemPedSI.Empresa_pedsi, ItemPedSI.Obra_pedsi, ItemPedSI.Insumo_pedsi, ItemPedSI.NumPedido_pedsi, UnidPL_cu, Unid_temp, Qtde_pedsi, ISNULL(Fator_cu, 1)")
+            strSQL.AppendLine("GROUP BY ItemPedSI.PlMes_pedsi, ItemPedSI.Empresa_pedsi, ItemPedSI.Obra_pedsi, ItemPedSI.Insumo_pedsi, ItemPedSI.NumPedido_pedsi, ItemPedSI.ItemPed_pedsi, UnidPL_cu, Unid_temp, Qtde_pedsi, ISNULL(Fator_cu, 1)")
 
             Dim dr As New Repositorio.ItensCot_temp()
             dr.loadDefaultView(strSQL.ToString)
@@ -152,23 +152,23 @@ Partial Public Class GerCotacao
                                 ,Servico_pedsi
                                 ,InsVinc_pedsi
                                 ,CASE
-		                            WHEN Unid_temp <> Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMenor * Tabela.Fator_cu)
+		                            WHEN Unid_temp = Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMenor * Tabela.Fator_cu)
 		                            ELSE SUM(Qtde_pedsi_MesMenor)
 	                            END AS Qtde_pedsi_MesMenor
                                 ,CASE
-		                            WHEN Unid_temp <> Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMaior * Tabela.Fator_cu)
+		                            WHEN Unid_temp = Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMaior * Tabela.Fator_cu)
 		                            ELSE SUM(Qtde_pedsi_MesMaior)
 	                            END AS Qtde_pedsi_MesMaior
                                 ,CASE
-		                            WHEN Unid_temp <> Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesIgual * Tabela.Fator_cu)
+		                            WHEN Unid_temp = Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesIgual * Tabela.Fator_cu)
 		                            ELSE SUM(Qtde_pedsi_MesIgual)
 	                            END AS Qtde_pedsi_MesIgual
                                 ,CASE
-		                            WHEN Unid_temp <> Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMenorOuIgual * Tabela.Fator_cu)
+		                            WHEN Unid_temp = Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMenorOuIgual * Tabela.Fator_cu)
 		                            ELSE SUM(Qtde_pedsi_MesMenorOuIgual)
 	                            END AS Qtde_pedsi_MesMenorOuIgual
                                 ,CASE
-		                            WHEN Unid_temp <> Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMaiorOuIgual * Tabela.Fator_cu)
+		                            WHEN Unid_temp = Tabela.UnidPL_cu THEN SUM(Qtde_pedsi_MesMaiorOuIgual * Tabela.Fator_cu)
 		                            ELSE SUM(Qtde_pedsi_MesMaiorOuIgual)
 	                            END AS Qtde_pedsi_MesMaiorOuIgual
                             FROM (SELECT
@@ -249,6 +249,8 @@ Partial Public Class GerCotacao
 			                            ,Unid_temp
 			                            ,Qtde_pedsi
 			                            ,ISNULL(Fator_cu, 1)
+			                            ,ItemPedSI.NumPedido_pedsi
+			                            ,ItemPedSI.ItemPed_pedsi
 			                            ,CompIns.Mes_cins) AS Tabela
                             GROUP BY Empresa_pedsi
 		                            ,Obra_pedsi
@@ -264,7 +266,7 @@ Partial Public Class GerCotacao
 
             ' Each row holds one planned item and Mes_cins with its five totals. Unlike the other
             ' overload, buckets are measured against each item's own Mes_cins. The factor is
-            ' applied only where Unid_temp and UnidPL_cu differ.
+            ' applied where Unid_temp and UnidPL_cu are equal.
             itensPedido.loadDefaultView(strSQL.ToString)
 
             Return itensPedido
