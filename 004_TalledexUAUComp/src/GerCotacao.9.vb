@@ -215,9 +215,9 @@ Partial Public Class GerCotacao
                        "                  	 AND Empresa_ItemServ = Empresa_cot " & _
                        "                   	 AND NumCot_ItemServ = Num_cot AND CodForn_ItemServ = " & intCodForn & ") , '') AS VARCHAR) + ' Pendentes') "
             view.Query.AddResultColumn(strComando, "Status")
-            ' This subquery reads the joined supplier columns, which is why both of them are in
-            ' the GROUP BY below.
-            strComando = " ((SELECT Nome_pes FROM Pessoas WHERE (Cod_pes = ItensCotacao.CodForn_item) OR (Cod_pes = ItensCotacaoServ.CodForn_itemServ)))"
+            ' This subquery reads the name of the given supplier, so it is the same on every row
+            ' of a quotation.
+            strComando = " ((SELECT Nome_pes FROM Pessoas WHERE (Cod_pes = " & intCodForn & ")))"
             view.Query.AddResultColumn(strComando, "DescForn")
 
             If intStatus <> -1 Then view.Where.Status_cot.Value = intStatus
@@ -253,8 +253,6 @@ Partial Public Class GerCotacao
             view.Query.AddGroupBy(view.ColumnNames.Descricao_cot)
             view.Query.AddGroupBy(view.ColumnNames.Data_cot)
             view.Query.AddGroupBy(view.ColumnNames.Tipo_cot)
-            view.Query.AddGroupBy(cotacao_Join.ColumnNames.CodForn_item)
-            view.Query.AddGroupBy(cotacaoServ_Join.ColumnNames.CodForn_ItemServ)
 
             view.Query.AddOrderBy(view.ColumnNames.Num_cot, WhereParameter.Dir.DESC)
 
