@@ -480,7 +480,7 @@ Public Class GerCustas
             strSQL.Append("        AND NumVend_Prc =                                                ").AppendLine(NumVenda)
             strSQL.Append("        AND GrupoParc_Prc =                                              ").AppendLine(GrupoParcela)
             strSQL.Append("        AND Tipo_Prc =                                                   ").AppendLine(String.Format("'{0}'", EscaparAspas(TipoParcela)))
-            strSQL.AppendLine("         UNION                                                       ")
+            strSQL.AppendLine("         UNION ALL                                                   ")
             strSQL.AppendLine(" SELECT COUNT(TotParc_Rec) AS TotalParc FROM Recebidas               ")
             strSQL.Append("      WHERE Empresa_Rec =                                                ").AppendLine(Empresa)
             strSQL.Append("        AND Obra_Rec =                                                   ").AppendLine(String.Format("'{0}'", EscaparAspas(Obra)))
