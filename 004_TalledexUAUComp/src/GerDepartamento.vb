@@ -146,7 +146,7 @@ Public Class GerDepartamento
             oAprovMedicao.Query.Load()
 
             If (oAprovMedicao.RowCount > 0) Then
-                oResultado.AddMensagem("Aprovação de contrato de serviço/material")
+                oResultado.AddMensagem("Aprovação de medições")
                 oResultado.Sucesso = True
             End If
             Return oResultado
