@@ -205,7 +205,7 @@ Public Class GerDescontoCondicional
                 Else
                     .Append(condicao & "    AND Empresa_dcv IS NULL ")
                 End If
-                .Append(" AND " & empresasObrasSelecionadas)
+                .Append(" AND (" & empresasObrasSelecionadas & ")")
                 .Append("    AND Obra_dcv Is NULL ")
                 .Append("    AND Tipo_dcv Is NULL ")
 
