@@ -63,7 +63,7 @@ Public Class GerDesembolso
                 resExec.Mensagem = "Controles Financeiros: " & Format(valorLancamentoFinanceiro, "Standard")
                 resExec.Mensagem = "Contas Pagas: " & Format(valorTotalPago, "Standard")
                 resExec.Mensagem = "Total desembolsado: " & Format(valorTotal, "Standard")
-                resExec.Mensagem = "Valor a gerar: " & Format(valorTotal + valorDesembolsoSolicitado - valorDesembolso, "Standard") & vbCrLf
+                resExec.Mensagem = "Valor a gerar: " & Format(valorTotal + valorDesembolsoSolicitado - valorDescontadoDesembolso - valorDesembolso, "Standard") & vbCrLf
             End If
             ' Success is derived from the message text: any non-blank message, whether set here or
             ' earlier on resExec, marks the check as failed.
