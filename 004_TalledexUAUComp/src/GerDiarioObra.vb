@@ -424,6 +424,7 @@ Public Class GerDiarioObra
         Try
             Dim ent As New OcorrenciasObra
             ent.Alter(Info)
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
