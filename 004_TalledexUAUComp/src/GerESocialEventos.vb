@@ -466,7 +466,7 @@ Public Class GerESocialEventos
                                                        evento.CodigoFuncionario,
                                                        Replace(DataDesligamento, "'", "''")))
 
-                            If oEventoConfirmado.RowCount > 0 Then 'Achou código de transferencia
+                            If oEventoConfirmado.RowCount > 0 AndAlso Not IsDBNull(oEventoConfirmado.GetColumn("ID")) Then 'Achou código de transferencia
 
                                 'novo ID 
                                 ' Código do funcionario + "|" + Indicador do tipo do desligamento + "|" + Código de transferencia
@@ -517,7 +517,7 @@ Public Class GerESocialEventos
 
                     oEventoConfirmado.loadDefaultView("SELECT MAX(NumSeq_AvPr) AS CodigoAviso FROM AvisoPrevio WHERE NumCapRH_AvPr = " & evento.CodigoFuncionario)
 
-                    If oEventoConfirmado.RowCount > 0 Then
+                    If oEventoConfirmado.RowCount > 0 AndAlso Not IsDBNull(oEventoConfirmado.GetColumn("CodigoAviso")) Then
                         Novo_IdRegistro = String.Format("{0}|{1}", evento.CodigoFuncionario, oEventoConfirmado.GetColumn("CodigoAviso"))
                         AtualizaRegistro(Novo_IdRegistro, evento.CodigoEmpresa, evento.NumeroEvento)
                     End If
@@ -813,7 +813,7 @@ Public Class GerESocialEventos
                     Dim auxNumRecibo As String
                     SQL.Clear()
                     With Info
-                        auxNumRecibo = IIf(String.IsNullOrEmpty(.GetValueColumn("ReciboEntrega_evtp")), "NULL", .GetValueColumn("ReciboEntrega_evtp"))
+                        auxNumRecibo = IIf(String.IsNullOrEmpty(.GetValueColumn("ReciboEntrega_evtp")), "NULL", String.Format("'{0}'", Replace(.GetValueColumn("ReciboEntrega_evtp"), "'", "''")))
                         auxVersaoProcessoEmissao = IIf(String.IsNullOrEmpty(.GetValueColumn("VerProcEmissao_evtp")), "NULL", String.Format("'{0}'", Replace(.GetValueColumn("VerProcEmissao_evtp"), "'", "''")))
                         SQL.AppendLine(String.Format(" SELECT  {0}       AS CodEmp_evtp, ", .CodEmp_evtp))
                         SQL.AppendLine(String.Format("         {0}       AS NumSeq_evtp, ", .NumSeq_evtp))
@@ -825,7 +825,7 @@ Public Class GerESocialEventos
                         SQL.AppendLine(String.Format("         {0}       AS VerProcEmissao_evtp, ", auxVersaoProcessoEmissao))
                         SQL.AppendLine(String.Format("         {0}       AS Retificacao_evtp,", .Retificacao_evtp))
                         SQL.AppendLine(String.Format("        '{0}'      AS IdRegistro_evtp, ", Replace(.IdRegistro_evtp, "'", "''")))
-                        SQL.AppendLine(String.Format("        '{0}'      AS nrRecibo ", auxNumRecibo))
+                        SQL.AppendLine(String.Format("         {0}       AS nrRecibo ", auxNumRecibo))
                     End With
                     .LoadFromSqlRepository(SQL.ToString)
                     Return eventoPendente
