@@ -20,6 +20,7 @@ Public Class GerEmpresas
 
             Dim bus As New Empresas
             bus.Insert(Info)
+            Return True
 
 
         Catch ex As Exception
@@ -34,6 +35,7 @@ Public Class GerEmpresas
 
             Dim bus As New Empresas
             bus.Alter(Info)
+            Return True
 
 
         Catch ex As Exception
@@ -48,6 +50,7 @@ Public Class GerEmpresas
         Try
             Dim bus As New Empresas
             bus.Delete(Codigo_emp)
+            Return True
 
         Catch ex As Exception
             Throw
@@ -115,7 +118,7 @@ Public Class GerEmpresas
             Dim EmpresaPrincipal As New Empresas
             Dim busEmpresas As New Empresas
             EmpresaPrincipal.LoadByPrimaryKey(empresa)
-            Dim CNPJRaiz As String = "SELECT empresas.Codigo_emp FROM empresas WHERE CGC_emp like '%" & EmpresaPrincipal.CGC_emp.Substring(1, 8) & "%'"
+            Dim CNPJRaiz As String = "SELECT empresas.Codigo_emp FROM empresas WHERE CGC_emp like '%" & EmpresaPrincipal.CGC_emp.Substring(0, 8) & "%'"
             Dim strSQlWhere As String = CNPJRaiz
             Return busEmpresas.LoadSqlRecordset(strSQlWhere, Nothing)
         Catch ex As Exception
@@ -472,7 +475,7 @@ Public Class GerEmpresas
 
             Dim strSQl As String = " Select top " & limitarRetornoEm.ToString & " Codigo_emp,CGC_emp,Desc_emp,InscrMunic_emp,IE_emp,CEP_emp,Endereco_emp,Setor_emp,Cidade_emp,UF_emp,email_emp,EmpRH.CodNatJur_erh from Empresas join EmpRH ON EmpRH.Empresa_erh = Codigo_emp"
 
-            If Not (empresa = 0 And IsNothing(cnpj) And IsNothing(descricaoEmpresa)) Then
+            If Not (empresa = 0 And String.IsNullOrEmpty(cnpj) And String.IsNullOrEmpty(descricaoEmpresa)) Then
 
                 strSQl &= " WHERE "
 
