@@ -166,6 +166,7 @@ Partial Public Class GerEmprestimoFunc
                         oTrans.CommitTransaction()
                     Else
                         oTrans.RollbackTransaction()
+                        oResultadoExecucao.Sucesso = False
                     End If
                 End If
 
@@ -179,7 +180,7 @@ Partial Public Class GerEmprestimoFunc
                                                                          oRepEmprestimoFunc.InstitFinanceira_timo, oRepEmprestimoFunc.NumContrato_timo)
 
 
-                sSql = oGerCalculoFolha.BuscarParcelasPagasEmprestimo(oInfoEmprestimoFunc.NumCapRH_timo, oInfoEmprestimoFunc.CodProvDesc_timo, oInfoEmprestimoFunc.Num_timo)
+                sSql = oGerCalculoFolha.BuscarParcelasPagasEmprestimo(oInfoEmprestimoFunc.NumCapRH_timo, oRepEmprestimoOriginal.CodProvDesc_timo, oInfoEmprestimoFunc.Num_timo)
 
                 ' These paid-instalment rows go both to validation and to
                 ' AlterarEmprestimoEParcelas, so both work from the same snapshot.
@@ -194,6 +195,7 @@ Partial Public Class GerEmprestimoFunc
                         oTrans.CommitTransaction()
                     Else
                         oTrans.RollbackTransaction()
+                        oResultadoExecucao.Sucesso = False
                     End If
                 End If
 
