@@ -204,12 +204,12 @@ Partial Public Class GerEmprestimoFunc
             ' Debit values are negated here, so a plain sum of Valor gives a net amount.
             sql.AppendLine("	 SELECT VwProvDescCalcMes.NumCapRH_PDCM AS NumCapRH, VwProvDescCalcMes.DataFolha_PDCM AS DataFolha, VwProvDescCalcMes.Natureza_PD, VwProvDescCalcMes.CredDeb_PDCM AS CredDeb, CASE WHEN VwProvDescCalcMes.CredDeb_PDCM = 'D' THEN VwProvDescCalcMes.Valor_PDCM * (-1) ELSE VwProvDescCalcMes.Valor_PDCM END AS Valor, VwProvDescCalcMes.CodIncINSS_PD AS CodIncINSS, VwProvDescCalcMes.CodIncIRRF_PD AS CodIncIRRF")
             sql.AppendLine("	 FROM VwProvDescCalcMes")
-            ' UNION drops identical rows. Two entries with the same employee, month, nature,
-            ' value and incidences are therefore counted once.
-            sql.AppendLine("	 UNION")
+            ' UNION ALL keeps identical rows. Two entries with the same employee, month, nature,
+            ' value and incidences are therefore each counted.
+            sql.AppendLine("	 UNION ALL")
             sql.AppendLine("	 SELECT VwProvDescFerias.NumCapRH_PDFer, VwProvDescFerias.DataFolha_PDFer, VwProvDescFerias.Natureza_PD, VwProvDescFerias.CredDeb_PDFer AS CredDeb, CASE WHEN VwProvDescFerias.CredDeb_PDFer = 'D' THEN VwProvDescFerias.Valor_PDFer * (-1) ELSE VwProvDescFerias.Valor_PDFer END AS Valor, VwProvDescFerias.CodIncINSS_PD AS CodIncINSS, VwProvDescFerias.CodIncIRRF_PD AS CodIncIRRF")
             sql.AppendLine("	 FROM VwProvDescFerias ")
-            sql.AppendLine("	 UNION")
+            sql.AppendLine("	 UNION ALL")
             sql.AppendLine(String.Format("	 SELECT VwProvDescRescisao.NumCapRH_PdRes, {0}, VwProvDescRescisao.Natureza_PD, VwProvDescRescisao.CredDeb_PdRes AS CredDeb, CASE WHEN VwProvDescRescisao.CredDeb_PdRes = 'D' THEN VwProvDescRescisao.Valor_PdRes * (-1) ELSE VwProvDescRescisao.Valor_PdRes END AS Valor, VwProvDescRescisao.CodIncINSS_PD AS CodIncINSS, VwProvDescRescisao.CodIncIRRF_PD AS CodIncIRRF", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("Rescisao.DataRescisao_Res", False)))
             sql.AppendLine("	 FROM VwProvDescRescisao")
             sql.AppendLine("	 INNER JOIN Rescisao ON VwProvDescRescisao.NumCapRH_PdRes = Rescisao.NumCapRH_Res")
@@ -376,9 +376,9 @@ Partial Public Class GerEmprestimoFunc
             Dim comentario As String
 
             If gravaJuros Then
-                comentario = $"- Empréstimo de número {numEmprestimo} mudou o mês da parcela da movimentação {numMovFunc} referente a juros de R$ {mesPagamentoOriginal:MM/yyyy} para R$ {mesPagamentoNovo:MM/yyyy} "
+                comentario = $"- Empréstimo de número {numEmprestimo} mudou o mês da parcela da movimentação {numMovFunc} referente a juros de {mesPagamentoOriginal:MM/yyyy} para {mesPagamentoNovo:MM/yyyy} "
             Else
-                comentario = $"- Empréstimo de número {numEmprestimo} mudou o mês da parcela da movimentação {numMovFunc}  de R$ {mesPagamentoOriginal:MM/yyyy} para R$ {mesPagamentoNovo:MM/yyyy} "
+                comentario = $"- Empréstimo de número {numEmprestimo} mudou o mês da parcela da movimentação {numMovFunc}  de {mesPagamentoOriginal:MM/yyyy} para {mesPagamentoNovo:MM/yyyy} "
             End If
 
             Dim vinculo As String = String.Format("EMPRESTIMOFUNC {0}-{1}-{2}", numEmprestimo, numCapRH, rubrica)
