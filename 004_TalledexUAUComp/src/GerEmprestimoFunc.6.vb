@@ -40,7 +40,7 @@ Partial Public Class GerEmprestimoFunc
                     ' it only when a surcharge rubric exists and an interest movement number was
                     ' given.
                     If (info.Tipo_timo = EnTipoEmprestimo.Empresa Or info.Tipo_timo = EnTipoEmprestimo.Consignado) AndAlso Not info.IsColumnNull("CodProvDescAcresc_timo") AndAlso info.CodProvDescAcresc_timo > 0 AndAlso numMovFuncJuros > 0 Then
-                        AlterarMovFuncParcelaEmprestimo(numCapRH, numMovFuncJuros, mesPagamento, rubricaEmprestimo, valor)
+                        AlterarMovFuncParcelaEmprestimo(numCapRH, numMovFuncJuros, mesPagamento, rubricaEmprestimo, New GerMovFunc().ConsultarMovFuncPorChave(numCapRH, numMovFuncJuros).GetColumn("Valor_MovF"))
                         GravarAnexoAlteracaoDataPagamentoParcela(numEmprestimo, numCapRH, rubricaEmprestimo, mesPagamentoOriginal, mesPagamento, numMovFuncJuros, True)
                     End If
                 End If
