@@ -207,7 +207,12 @@ Partial Public Class GerEmprestimoFunc
 
                 ElseIf EnTipoEmprestimo.eConsignado <> _EmprestimoInfo.Tipo_timo Then
 
-                    If MetodosGerais.ArredN(valorParcela, 2) < MetodosGerais.ArredN(valorParcelaOriginal, 2) Then
+                    If valorJurosParcela < 0 Then
+                        resultado.AddMensagem("- O valor dos juros da parcela não pode ser negativo")
+                        resultado.Sucesso = False
+                        resultado.CampoValidado = "3"
+                        Return resultado
+                    ElseIf MetodosGerais.ArredN(valorParcela, 2) < MetodosGerais.ArredN(valorParcelaOriginal, 2) Then
                         resultado.AddMensagem("- Esta é a última parcela. Ao alterar o valor da parcela, a diferença entre os valores será perdoada.")
                         resultado.Sucesso = True
                         resultado.CampoValidado = "2"
@@ -216,11 +221,6 @@ Partial Public Class GerEmprestimoFunc
                         resultado.AddMensagem("- Esta é a última parcela. Ao alterar o valor dos juros, a diferença entre os valores será perdoada.")
                         resultado.CampoValidado = "3"
                         resultado.Sucesso = True
-                        Return resultado
-                    ElseIf valorJurosParcela < 0 Then
-                        resultado.AddMensagem("- O valor dos juros da parcela não pode ser negativo")
-                        resultado.Sucesso = False
-                        resultado.CampoValidado = "3"
                         Return resultado
                     End If
 
