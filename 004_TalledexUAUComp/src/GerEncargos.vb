@@ -1175,7 +1175,7 @@ LEFT JOIN VwProvDescCalc
                 " Pessoas.dtnasc_pes, CodCTrab_CapRH, Moeda_SalF, MatFunc_CapRH, Estagiario_CapRH, CASE WHEN ULTIMAFUNCAO.CodCargo_Cal IS NULL THEN CodCargo_CapRh ELSE ULTIMAFUNCAO.CodCargo_Cal END CodCargo_CapRh, Pessoas.Nome_pes," & vbNewLine & _
                 " CASE WHEN ULTIMAFUNCAO.NumFunc_Cal IS NULL THEN NumFunc_CapRh ELSE ULTIMAFUNCAO.NumFunc_Cal END AS NumFunc_CapRh, (CartTrab_CapRH + ' / ' +  SerieCT_CapRH + CASE WHEN DvSerieCt_CapRh IS NULL THEN '' ELSE '-' END  + isnull(DvSerieCt_CapRh,'') + ' / ' + UfCt_CapRh) AS CTPS, " & vbNewLine & _
                 " CASE WHEN ULTIMAFUNCAO.DesFuncao IS NULL THEN Funcao.Descricao_Func ELSE ULTIMAFUNCAO.DesFuncao END AS Descricao_Func, Funcao.CodIRRF_Func, Funcao.PorcSat_Func, CASE WHEN ULTIMAFUNCAO.DesCargo IS NULL THEN Cargos.Descr_cad ELSE ULTIMAFUNCAO.DesCargo END AS Descr_cad, " & vbNewLine
-        strSQL = strSQL & " (SELECT TOP 1 CPRH.CodSitF_CapRH FROM CapacitacaoRH CPRH WHERE CPRH.Num_CapRH = Num_CapRH ) AS CodSitF, " & vbNewLine & _
+        strSQL = strSQL & " (SELECT TOP 1 CPRH.CodSitF_CapRH FROM CapacitacaoRH CPRH WHERE CPRH.Num_CapRH = CapacitacaoRH.Num_CapRH ) AS CodSitF, " & vbNewLine & _
                 " DataFolha, ValorFGTSAnt, SUM(QtdeHora) AS QtdeHora, MAX(ValorBruto) AS ValorBruto, " & vbNewLine & _
                 " SUM(ValorProvento) AS ValorProvento, SUM(ValorDesconto) AS ValorDesconto, " & vbNewLine & _
                 " SUM(ValorLiquido) AS ValorLiquido, SUM(ValorFGTS) AS ValorFGTS, SUM(ValorTribFGTS) AS ValorTribFGTS, " & vbNewLine & _
@@ -1381,9 +1381,13 @@ LEFT JOIN VwProvDescCalc
                 rsCalculos.MoveNext()
             End While
 
+            Dim filtroInconsistencia As String = ""
             For contAux = 0 To capRhAlocacao.RetornarCountListaMensagem() - 1
-                rsCalculos.Filter = "numCap <> " & capRhAlocacao.RetornarItemListaMensagem(contAux).NumCapRH.ToString
+                filtroInconsistencia &= If(filtroInconsistencia = "", "", " AND ") & "numCap <> " & capRhAlocacao.RetornarItemListaMensagem(contAux).NumCapRH.ToString
             Next
+            If filtroInconsistencia <> "" Then
+                rsCalculos.Filter = filtroInconsistencia
+            End If
 
             If rsCalculos.RecordCount > 0 Then
                 UAUPrompt.SetMessageProgress("Dividindo rubricas por alocação (Calculando proporcionalidade)", 0, 0)
