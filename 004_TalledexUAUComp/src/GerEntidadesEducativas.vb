@@ -232,7 +232,7 @@ Public Class GerEntidadesEducativas
             Dim Ent As New EntidadeEducativa
             resultado.Sucesso = False
             Ent = Ent.ConsultarPorPessoa(info.CodPes_educ, info.NumEst_educ)
-            If Ent.RowCount > 0 Then
+            If Ent.RowCount > 0 AndAlso (info.IsColumnNull(info.ColumnNames.Numero_educ) OrElse Ent.Numero_educ <> info.Numero_educ) Then
                 resultado.AddMensagem("Entidade já cadastrada para o estabelecimento!")
                 Return resultado
             End If
