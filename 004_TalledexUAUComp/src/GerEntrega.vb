@@ -246,7 +246,7 @@ Public Class GerEntrega
 						itemEntrega.CodForn_ItensEnt = codigoFornecedor
 						itemEntrega.Empresa_ItensEnt = itensCotacao.Empresa_item
 
-						If Not itemEntrega.IsColumnNull(itemEntrega.ColumnNames().CodIns_ItensEnt) Then
+						If Not geradorCotacao.ValidarCotacaoServicoPorEmpresaCotacao(CShort(cotacao.Empresa_cot), CInt(cotacao.Num_cot)) Then
 							itemEntrega.CodIns_ItensEnt = itensCotacao.CodIns_item
 						Else
 							itemEntrega.CodServ_ItensEnt = itensCotacao.CodIns_item
@@ -270,6 +270,10 @@ Public Class GerEntrega
 				If listaDadosItensEntrega.Count > 0 Then
 					' Only the result of the last quotation written is returned.
 					resultado = GravarEntregas(entrega, listaDadosItensEntrega.ToArray)
+					If Not resultado.Sucesso Then
+						transMgr.RollbackTransaction()
+						Return resultado
+					End If
 				End If
 
 
@@ -441,6 +445,7 @@ Public Class GerEntrega
 						' A failed write stops generation at this delivery and returns that
 						' result.
 						If Not resultado.Sucesso Then
+							transMgr.RollbackTransaction()
 							Return resultado
 						End If
 					End If
