@@ -173,7 +173,7 @@
             strSqlCriacao.AppendLine("SELECT Descr_ins, Num_epi, CodIns_epi, CertifAprovDocAval_epi, AtivoInativo_epi, UsrAlt_epi, DataAlt_epi, Anexo_epi")
             strSqlCriacao.AppendLine("   FROM EquipamentoProtecaoIndividual")
             strSqlCriacao.AppendLine("   INNER JOIN InsumosGeral ON InsumosGeral.Cod_ins = EquipamentoProtecaoIndividual.CodIns_epi")
-            strSqlCriacao.AppendLine(String.Format("  WHERE AtivoInativo_epi = {0}", 0))
+            strSqlCriacao.AppendLine(String.Format("  WHERE AtivoInativo_epi <> {0}", 0))
 
             repEquipamentoProtecaoIndividual.loadDefaultView(strSqlCriacao.ToString)
 
