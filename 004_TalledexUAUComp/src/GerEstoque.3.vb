@@ -65,10 +65,10 @@ Partial Public Class GerEstoque
                         If fEstoque.Status_Est = 0 Then
 
                             ' Entries are reloaded for the whole item process each time a
-                            ' status-0 stock row is reached, using the amount still
-                            ' outstanding at that point.
+                            ' status-0 stock row is reached, using only the part of the
+                            ' outstanding amount that this stock row absorbs.
                             entrada = ConsultarEntradaEstoquePorItemProcesso(infoItensProc.Itens_proc)
-                            qtdeEntradaEstoqueASerDescontada = qtdeEstoqueASerDescontada
+                            qtdeEntradaEstoqueASerDescontada = Math.Max(qtdeEstoqueASerDescontada, -fEstoque.Qtde_Est)
 
                             'Devemos descontar as quantidades na tabela 
                             'de entrada
@@ -101,7 +101,7 @@ Partial Public Class GerEstoque
                             ' The newest delivery of each key comes first, so the latest
                             ' deliveries are cancelled before older ones.
                             historico.DefaultView.Sort = "Empresa_hen, Obra_hen, NumProc_hen, NumIns_hen, Entrega_hen DESC "
-                            qtdeHistoricoASerDescontada = qtdeEstoqueASerDescontada
+                            qtdeHistoricoASerDescontada = Math.Max(qtdeEstoqueASerDescontada, -fEstoque.Qtde_Est)
 
                             While Not historico.DefaultView.EOF And qtdeHistoricoASerDescontada <> 0
 
@@ -298,7 +298,7 @@ Partial Public Class GerEstoque
                     AND NumCot_est = {5} 
                     AND ControlaEst_est = {6} 
                     AND ValPrecoUnit_est = {7} 
-                    AND NumOC_est {8}", empresa, Replace(obra, "'", "''"), processo, Replace(insumo, "'", "''"), numFEstoque, numCotacao, controlaEstoque, precoUnitario, If(numOrdemCompra = 0, "IS NULL", "=" & numOrdemCompra))
+                    AND NumOC_est {8}", empresa, Replace(obra, "'", "''"), processo, Replace(insumo, "'", "''"), numFEstoque, numCotacao, If(controlaEstoque, 1, 0), Str(precoUnitario), If(numOrdemCompra = 0, "IS NULL", "=" & numOrdemCompra))
             insGeneric.ExecuteSql(sql, Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
         Catch ex As Exception
             Throw
@@ -364,7 +364,7 @@ Partial Public Class GerEstoque
                                             Str(Info.ValPrecoUnit_Est),
                                             Info.Status_Est,
                                             Info.ControlaEst_Est,
-                                            Info.NumOC_Est,
+                                            If(Info.IsColumnNull(Info.ColumnNames.NumOC_Est), "NULL", Info.NumOC_Est.ToString),
                                             Info.Empresa_est,
                                             Info.NumEst_Est,
                                             Info.Empresa_est,
@@ -378,7 +378,7 @@ Partial Public Class GerEstoque
                                             Str(Info.ValPrecoUnit_Est),
                                             Info.Status_Est,
                                             Info.ControlaEst_Est,
-                                            If(IsDBNull(Info.NumOC_Est), "NULL", Info.NumOC_Est.ToString))
+                                            If(Info.IsColumnNull(Info.ColumnNames.NumOC_Est), "NULL", Info.NumOC_Est.ToString))
 
             insGeneric.ExecuteSql(sql, Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
 
@@ -491,8 +491,11 @@ Partial Public Class GerEstoque
             If fEstoque.RowCount <> 0 Then
                 retorno = True
                 With fEstoque
-                    .NumOC_Est = numeroOrdemCompra
-                    .Alter(fEstoque.GetInfoData)
+                    While Not .DefaultView.EOF
+                        .NumOC_Est = numeroOrdemCompra
+                        .Alter(fEstoque.GetInfoData)
+                        .MoveNext()
+                    End While
 
                 End With
             End If
