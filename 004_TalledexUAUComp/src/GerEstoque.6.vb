@@ -37,7 +37,7 @@ Partial Public Class GerEstoque
                     'Instancia nova a cada iteração
                     infoSaida = New Repositorio.SiSaidaInfo
                     'Obtem preço
-                    If CDbl(CDec(siAprovada.DefaultView.Fields("ValDiferenca_item").Value)) <> 0 Then
+                    If Not IsDBNull(siAprovada.DefaultView.Fields("ValDiferenca_item").Value) AndAlso CDbl(CDec(siAprovada.DefaultView.Fields("ValDiferenca_item").Value)) <> 0 Then
 
                         If siAprovada.DefaultView.Fields("G1G2_ins").Value = 1 Then
 
@@ -98,15 +98,15 @@ Partial Public Class GerEstoque
                         'Caso seja mesma SI
                         If siSaidaTotValDiferenca.RowCount > 0 Then
                             ' Only when the running total of earlier differences plus this row's
-                            ' value comes to exactly one cent either way is that total folded into
+                            ' value comes to one cent either way, once rounded to cents, is that total folded into
                             ' this row. Any other gap is left as it is.
-                            If Math.Abs(CDec(siSaidaTotValDiferenca.DefaultView.Fields("TotalSiSaida").Value) + valorProporcional) = 0.01 Then
+                            If Math.Round(Math.Abs(CDec(siSaidaTotValDiferenca.DefaultView.Fields("TotalSiSaida").Value) + valorProporcional), 2) = 0.01 Then
                                 valorProporcional = CDec(siSaidaTotValDiferenca.DefaultView.Fields("TotalSiSaida").Value) + valorProporcional
                             End If
                         End If
                     End If
 
-                    Dim unidade As String = CStr(siAprovada.DefaultView.Fields("UnidProc_item").Value)
+                    Dim unidade As String = Convert.ToString(siAprovada.DefaultView.Fields("UnidProc_item").Value)
 
                     ' This overwrites the starting cost from above. The posted total is always
                     ' custoUnit × vlUnitario.
