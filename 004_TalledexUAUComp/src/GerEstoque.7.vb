@@ -26,8 +26,8 @@ Partial Public Class GerEstoque
 
         Dim preco As Decimal = 0
         Dim valDiferenca As Decimal = 0
-        ' Holds the NumProc-InsumoProc key of the previous row. It starts empty, so the first row
-        ' never counts as a key change.
+        ' Holds the NumProc-InsumoProc key of the current row, which the next row's key is
+        ' compared with.
         Dim NumProcInsumo As String = ""
         Dim whereInsert As String = ""
         Dim StrInsert As String = ""
@@ -68,7 +68,7 @@ Partial Public Class GerEstoque
             comm = objetoDB.LoadSqlRecordset(sql.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
 
             Do While Not comm.EOF
-                If CBool(comm.Fields("G1G2_ins").Value) Then
+                If comm.Fields("G1G2_ins").Value = 1 Then
                     preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(comm.Fields("Preco_sisai").Value), 2))
                     ' Adds up what the rounding drops. For example, a raw price of 10.456 with
                     ' preco 10.46 adds -0.004, which is carried until it is folded into a price.
@@ -76,13 +76,14 @@ Partial Public Class GerEstoque
 
                     ' Looks at the next row to find the end of the data or a change of key. The
                     ' carried difference is reset at either point.
+                    NumProcInsumo = comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value
                     comm.MoveNext()
                     If comm.EOF Then
-                        preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(comm.Fields("Preco_sisai").Value + valDiferenca), 2))
+                        preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(preco + valDiferenca), 2))
                         valDiferenca = 0
                     Else
                         If comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value <> NumProcInsumo And Not String.IsNullOrEmpty(NumProcInsumo) Then
-                            preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(comm.Fields("Preco_sisai").Value + valDiferenca), 2))
+                            preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(preco + valDiferenca), 2))
                             valDiferenca = 0
                         End If
                     End If
@@ -102,7 +103,7 @@ Partial Public Class GerEstoque
                 whereInsert = "  WHERE Empresa_tmp = " & comm.Fields("Empresa_sisai").Value &
                               "    AND Obra_tmp = '" & TextoSql(comm.Fields("Obra_sisai").Value) & "'" &
                               "    AND Item_tmp = '" & TextoSql(comm.Fields("Item_sisai").Value) & "'" &
-                              "    AND Mes_tmp = '" & Format(comm.Fields("PLMes_sisai").Value, "MM/DD/YYYY") & "'" &
+                              "    AND Mes_tmp = '" & Format(comm.Fields("PLMes_sisai").Value, "MM/dd/yyyy") & "'" &
                               "    AND Comp_tmp = '" & TextoSql(comm.Fields("Comp_sisai").Value) & "'" &
                               "    AND Prod_tmp = " & comm.Fields("Prod_sisai").Value &
                               "    AND Contrato_tmp = " & comm.Fields("Contrato_sisai").Value &
@@ -117,7 +118,7 @@ Partial Public Class GerEstoque
                              "  INSERT INTO EstoqueTemp(Empresa_tmp, Obra_tmp, Item_tmp, Mes_tmp, Comp_tmp, Prod_tmp, Contrato_tmp, Ins_tmp, NumProc_tmp, InsumoProc_tmp, EstSai_tmp, Qtde_tmp, Preco_tmp, CompPrecoReal_tmp) " &
                              "VALUES(" & comm.Fields("Empresa_sisai").Value & ", '" & TextoSql(comm.Fields("Obra_sisai").Value) & "'" &
                                      ", '" & TextoSql(comm.Fields("Item_sisai").Value) & "'" &
-                                     ", '" & Format(comm.Fields("PLMes_sisai").Value, "MM/DD/YYYY") & "'" &
+                                     ", '" & Format(comm.Fields("PLMes_sisai").Value, "MM/dd/yyyy") & "'" &
                                      ", '" & TextoSql(comm.Fields("Comp_sisai").Value) & "'" &
                                      ", " & comm.Fields("Prod_sisai").Value &
                                      ", " & comm.Fields("Contrato_sisai").Value &
