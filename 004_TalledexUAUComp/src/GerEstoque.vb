@@ -189,11 +189,10 @@ Partial Public Class GerEstoque
         If String.IsNullOrEmpty(codigosLocalizacao) Then
             query.AppendLine(" SUM(ROUND(FEstoque.Qtde_Est, CasaDecQtde_ProcPar)) AS [Qtde_Est], ")
         Else
-            query.AppendLine(" SUM(ROUND(FEstoque.QtdeEst_LocEst, CasaDecQtde_ProcPar)) AS [Qtde_Est], ")
+            query.AppendLine(" SUM(ROUND(lie.QtdeEst_LocEst, CasaDecQtde_ProcPar)) AS [Qtde_Est], ")
         End If
 
-        query.AppendLine(String.Format("SUM(ROUND(FEstoque.Qtde_Est, CasaDecQtde_ProcPar)) AS [Qtde_Est],
-                               ROUND((SUM((FEstoque.ValPrecoUnit_est) * (FEstoque.Qtde_est)) / SUM(FEstoque.Qtde_est)), CasaDecQtde_ProcPar) AS [ValPrecoUnit_est],
+        query.AppendLine(String.Format("ROUND((SUM((FEstoque.ValPrecoUnit_est) * (FEstoque.Qtde_est)) / SUM(FEstoque.Qtde_est)), CasaDecPreco_ProcPar) AS [ValPrecoUnit_est],
                                ROUND(SUM(FEstoque.ValPrecoUnit_est * FEstoque.Qtde_est), 2) AS [Total],
                                MAX(Entrada.DataCad_ent)            AS [DataCad_ent], f.DataCad_ent EntradaMaisAntiga, CasaDecQtde_ProcPar, lie.codlocarm_locest
                         FROM   FEstoque
@@ -265,14 +264,12 @@ Partial Public Class GerEstoque
 								INNER JOIN fn_ListForTableThreeFields('{0}', ',') AS lista
 								ON festoque.ins_est = lista.Campo1", Replace(strItemQtdeCasaDecUnidade, "'", "''")))
 
-        ' The string must not be empty, because Substring reads its last character. A trailing "/"
-        ' means no unit was given, and then rows are matched on item code alone. Only the final
-        ' character is checked, so for a list this looks at the last entry only.
-        If Not strItemQtdeCasaDecUnidade.Substring(strItemQtdeCasaDecUnidade.Length - 1, 1) = "/" Then
-            query.AppendLine(" 
-								                        AND casadecqtde_procpar = lista.Campo2
-								                        AND unidproc_item = lista.Campo3 ")
-        End If
+        ' An entry with a trailing "/" has no unit, and then its rows are matched on item code
+        ' alone. Each entry is checked on its own.
+        query.AppendLine(" 
+								                        AND (ISNULL(lista.Campo3, '') = ''
+								                             OR (casadecqtde_procpar = lista.Campo2
+								                        AND unidproc_item = lista.Campo3)) ")
 
         ' Entry dates later than the oldest entry found by the OUTER APPLY are dropped, so stock
         ' is offered oldest first. When Entrada has no match, DataCad_ent is NULL and the
@@ -299,14 +296,14 @@ Partial Public Class GerEstoque
         ' Rows whose location row is missing fail this test, which turns the LEFT JOIN above into
         ' a filter.
         If Not String.IsNullOrEmpty(codigosLocalizacao) Then
-            query.AppendLine(String.Format(" AND CodLocArm_LocEst IN ('{0}') ", Replace(codigosLocalizacao, "'", "''")))
+            query.AppendLine(String.Format(" AND CodLocArm_LocEst IN ('{0}') ", String.Join("','", Replace(codigosLocalizacao, "'", "''").Split(","c))))
         End If
 
 
         ' f.DataCad_ent and the location code are selected without aggregation, so they must stay
         ' in the grouping.
         query.AppendLine(" GROUP BY CodInsProc_Item, [Desc_cger], [CapAplic_Ins], Itens_Proc.UnidProc_Item, FEstoque.[NumEst_est], FEstoque.[NumProc_est], 
-                                  FEstoque.[NumCot_est], FEstoque.[NumOC_est], [CasaDecQtde_ProcPar], f.DataCad_ent, CasaDecQtde_ProcPar, lie.codlocarm_locest ")
+                                  FEstoque.[NumCot_est], FEstoque.[NumOC_est], [CasaDecQtde_ProcPar], f.DataCad_ent, CasaDecPreco_ProcPar, lie.codlocarm_locest ")
 
 
         Resultado.LoadDefaultView(query.ToString)
