@@ -169,7 +169,7 @@ Public Class GerEventos
             End If
 
             If dataFinal = DateTime.MinValue Then
-                dataFinal = DateTime.MaxValue
+                dataFinal = DateTime.MaxValue.Date.AddDays(-1)
             End If
 
             ' The date filter starts with AND only if the licence filter already added a WHERE.
