@@ -179,6 +179,36 @@ Public Class GerExameToxicologico
         End Try
     End Function
 
+    Private Function ExisteOutroExameComCodigo(NumCapRH As Integer, CodigoExame As String, Sequencia As Integer) As Boolean
+        Try
+            Dim oOutroFuncionario As New ExameToxicologico
+            With oOutroFuncionario
+                .Where.CodigoExame_Etx.Operator = WhereParameter.Operand.Equal
+                .Where.CodigoExame_Etx.Value = CodigoExame
+                .Where.NumCapRH_Etx.Operator = WhereParameter.Operand.NotEqual
+                .Where.NumCapRH_Etx.Value = NumCapRH
+                .Query.Load("AND")
+                If .RowCount > 0 Then Return True
+            End With
+
+            Dim oMesmoFuncionario As New ExameToxicologico
+            With oMesmoFuncionario
+                .Where.CodigoExame_Etx.Operator = WhereParameter.Operand.Equal
+                .Where.CodigoExame_Etx.Value = CodigoExame
+                .Where.NumCapRH_Etx.Operator = WhereParameter.Operand.Equal
+                .Where.NumCapRH_Etx.Value = NumCapRH
+                If Sequencia > 0 Then
+                    .Where.Sequencia_Etx.Operator = WhereParameter.Operand.NotEqual
+                    .Where.Sequencia_Etx.Value = Sequencia
+                End If
+                .Query.Load("AND")
+                Return (.RowCount > 0)
+            End With
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
     Public Function ConsultarExameToxicologicoPorFuncionarioECodigoExame(NumCapRH As Integer, CodigoExame As String) As Boolean
         Try
             Dim oExameToxicologico As New ExameToxicologico
@@ -383,7 +413,7 @@ Public Class GerExameToxicologico
             ' The codes RECUSA00000000000 and PENDENTE000000000 are exempt from the uniqueness
             ' check, so several records may share them. The query runs only for other codes.
             If oExameTox.CodigoExame_Etx <> "RECUSA00000000000" And
-               oExameTox.CodigoExame_Etx <> "PENDENTE000000000" AndAlso ConsultarExameToxicologicoPorCodigoExame(oExameTox.CodigoExame_Etx, oExameTox.Sequencia_Etx) Then
+               oExameTox.CodigoExame_Etx <> "PENDENTE000000000" AndAlso ExisteOutroExameComCodigo(oExameTox.NumCapRH_Etx, oExameTox.CodigoExame_Etx, oExameTox.Sequencia_Etx) Then
                 oResultado.Mensagem = "Favor informar outro código de exame, pois esse já está sendo utilizado!"
                 oResultado.CampoValidado = "CodExame"
                 Return oResultado
@@ -542,7 +572,7 @@ Public Class GerExameToxicologico
                                "Nome do médico:|" & strNomeDoMedicoAtual & vbNewLine &
                                "CRM/UF do médico:|" & strCrmMedicoAtual & "/" & strUfMedicoAtual & vbNewLine &
                                "Código do exame:|" & oExameToxAtual.CodigoExame_Etx & vbNewLine &
-                               "Código laboratório:|" & oExameToxAtual.CodPesLaboratorio_Etx & vbNewLine &
+                               "Código laboratório:|" & intLaboratorioAtual & vbNewLine &
                                "Nome laboratório:|" & strNomeDoLaboratorioAtual
             End If
 
