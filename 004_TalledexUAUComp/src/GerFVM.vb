@@ -634,7 +634,7 @@ Public Class GerFVM
 
         Try
             FvmPes = compFvm.ConsultarFvmPorChave(empresa, obra, insumo, numFvm)
-            If FvmPes.RowCount > 0 AndAlso Not String.IsNullOrEmpty("usrCad_ContMat") Then
+            If FvmPes.RowCount > 0 AndAlso Not IsDBNull(FvmPes.DefaultView.RowSet.Fields("usrCad_ContMat").Value) Then
                 usr = FvmPes.DefaultView.RowSet.Fields("usrCad_ContMat").Value
             End If
             Return usr
