@@ -182,13 +182,15 @@ Public Class GerFerias
                 End If
 
                 ' This is the only place a WHERE is written. The year and date filters below
-                ' start with AND and need one of these two lines to have been emitted. WHERE 0
+                ' start with AND and need one of these lines to have been emitted. WHERE 0
                 ' = 1 returns no rows but keeps the column set, so a grid bound to the result
                 ' is emptied.
                 If numCapRH <> "" Then
                     .AppendLine(String.Format(" WHERE Num_CapRH IN ({0}) ", SomenteListaNumerica(numCapRH)))
                 ElseIf limpeGridSeCapRHVazio Then
                     .AppendLine("  WHERE 0 = 1 ")
+                Else
+                    .AppendLine("  WHERE 1 = 1 ")
                 End If
 
                 If anoAquisicao <> "" Then
@@ -611,8 +613,8 @@ Public Class GerFerias
                     .AppendLine("       FROM Ferias")
                     .AppendLine(String.Format("INNER JOIN (SELECT {0}", SqlDeparaProvDescFeriasParaFolha("")))
                     ' Closes the CASE opened by SqlDeparaProvDescFeriasParaFolha. Codes not in
-                    ' the map take codigoRubrica as their mapped value.
-                    .AppendLine(String.Format("                      ELSE {0} END AS CodProvDesc_PDFer", codigoRubrica))
+                    ' the map keep their own code as their mapped value.
+                    .AppendLine("                      ELSE CodProvDesc_PDFer END AS CodProvDesc_PDFer")
                     .AppendLine("                      ,NumCapRH_PDFer, DataAnoAq_PDFer, NumFer_PDFer, DataFolha_PDFer")
                     .AppendLine("               FROM ProvDescFerias")
                     .AppendLine("            ) AS ProvDescFerias")
@@ -717,7 +719,7 @@ Public Class GerFerias
         With New AqFerias
             Try
                 SQL = "SELECT 1 FROM AqFerias " & vbCrLf & _
-                "   INNER JOIN Ferias ON NumCapRH_AqF = NumCapRH_Fer AND DataAnoAq_AqF = DataAnoAq_AqF" & vbCrLf & _
+                "   INNER JOIN Ferias ON NumCapRH_AqF = NumCapRH_Fer AND DataAnoAq_AqF = DataAnoAq_Fer" & vbCrLf & _
                 "WHERE NumCapRH_AqF = " & numCapRh & vbCrLf & _
                 "   AND Coletiva_Fer = 0" & vbCrLf & _
                 "   AND DataTermino_Fer < DataIni_AqF" & vbCrLf & _
@@ -1257,13 +1259,10 @@ Public Class GerFerias
                     Next
                 End If
 
-                ' When no period qualifies, the UPDATE is skipped and FeriasVenc_CapRH keeps
-                ' its value.
-                If qtdeFeriasVencidas > 0 Then
-                    strSql = String.Format("UPDATE CapacitacaoRH SET FeriasVenc_CapRH = {0} ", qtdeFeriasVencidas) &
-                             String.Format("                     WHERE Num_CapRH      = {0} ", numCapRH)
-                    AqFeriasObj.ExecuteSql(strSql, Nothing, CommandTypeEnum.adCmdText, 0)
-                End If
+                ' When no period qualifies, the UPDATE writes 0 to FeriasVenc_CapRH.
+                strSql = String.Format("UPDATE CapacitacaoRH SET FeriasVenc_CapRH = {0} ", qtdeFeriasVencidas) &
+                         String.Format("                     WHERE Num_CapRH      = {0} ", numCapRH)
+                AqFeriasObj.ExecuteSql(strSql, Nothing, CommandTypeEnum.adCmdText, 0)
             End Using
 
         Catch ex As Exception
