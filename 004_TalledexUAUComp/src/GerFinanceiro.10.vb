@@ -460,9 +460,9 @@ Partial Public Class GerFinanceiro
                 End If
 
                 ' acrescMedicaoSimulado is a Double, so Nothing here means 0. Measurement
-                ' surcharge rows are added only for a nonzero share, with the first carrying
-                ' parcTotValor.
-                If (acrescMedicaoSimulado <> Nothing) Then
+                ' surcharge rows are added for a nonzero share, and the first installment gets
+                ' one whenever there is a total, carrying parcTotValor.
+                If (acrescMedicaoSimulado <> Nothing OrElse (i = 0 AndAlso totalAcrescMedicaoParcelas > 0)) Then
 
                     procParcSimuladas.listaAcrescDescMedicao.Add(New AcresDescMedicaoInfo() With {.Empresa_Acd = procParcMnt.Dados_proc.Empresa_proc,
                                                                                                  .Contrato_Acd = procParcMnt.Dados_proc.Contrato_Proc,
