@@ -92,6 +92,10 @@ Partial Public Class GerFinanceiro
                 ' ##############################################################################################################
 
                 ' Verificar, se há algum desconto cadastrado para o cliente, se o valor da primeira parcela descontado o valor total de descontos não pode ser zerado ou negativo.
+                If (Not valoresNovasParcelas.Any(Function(x) x.SequenciaParcela = 1)) Then
+                    resultado.AddMensagem("Não foi informado valor para a primeira parcela. Verifique a lista de valores informados para as parcelas!")
+                    Return resultado
+                End If
                 Dim valorPrimeiraParcela As Double = valoresNovasParcelas.Select(Function(list) list).Where(Function(x) x.SequenciaParcela = 1).First().ValorParcela
                 ' The first installment must be strictly greater than the total discounts. A first
                 ' installment of 50.00 with 50.00 in discounts is refused.
@@ -424,10 +428,10 @@ Partial Public Class GerFinanceiro
 
             If (contas.RowCount > 0) Then
 
-                contas.ExecuteSql(String.Format("UPDATE ContasReceber 
+                contas.ExecuteSql(String.Format("UPDATE ContasPagas 
                                                 SET CategMovFin_Pag = '{0}'
-                                              WHERE Empresa_Prc = {1}
-                                                AND Obra_Prc = '{2}'
+                                              WHERE Empresa_pag = {1}
+                                                AND ObraProc_Pag = '{2}'
                                                 AND NumProc_Pag = {3}
                                                 and NumParc_Pag =  {4}", _
                                                 Replace(categMovFinanc, "'", "''"), contas.Empresa_pag, Replace(contas.ObraProc_Pag, "'", "''"), contas.NumProc_Pag, contas.NumParc_Pag))
