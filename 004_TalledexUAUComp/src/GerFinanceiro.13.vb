@@ -253,6 +253,8 @@ Partial Public Class GerFinanceiro
                     If InStr(1, codigoBarras, ".", CompareMethod.Binary) = 0 Then
                         strFormat.Set(codigoBarras.ToString)
                         codigoBarras = strFormat.ToString
+                    Else
+                        strFormat.Set(codigoBarras.ToString)
                     End If
 
                     resultadoExecucao = ValidarCodBarras(codigoBarras)
@@ -281,6 +283,8 @@ Partial Public Class GerFinanceiro
                     If InStr(1, codigoBarras, " ", CompareMethod.Binary) = 0 Then
                         strFormat.Set(codigoBarras.ToString)
                         codigoBarras = strFormat.ToString
+                    Else
+                        strFormat.Set(codigoBarras.ToString)
                     End If
 
                     resultadoExecucao = ValidarCodBarrasConcesionarios(codigoBarras)
@@ -354,6 +358,7 @@ Partial Public Class GerFinanceiro
             If strBuilder.ToString() <> "" Then
                 resultadoExecucao.LimparMensagem()
                 resultadoExecucao.Mensagem = strBuilder.ToString()
+                resultadoExecucao.Sucesso = False
             End If
 
             ' Without literals, the caller's code is overwritten with the code stored on the
