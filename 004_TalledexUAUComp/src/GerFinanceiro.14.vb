@@ -132,7 +132,7 @@ Partial Public Class GerFinanceiro
 	''' 4+6=10, 11-10=1, so the result is "1". A code that matches no case returns "0".
 	''' </summary>
 	Public Function Modulo11(strNossoNum As String, strPeso As String, strNumBanco As String, Optional bytTipoCobranca As Byte = 0, Optional bytTamPeso As Byte = 1) As String
-		Dim intCalculoDV As Integer
+		Dim intCalculoDV As String = "0"
 		Dim intModulo11 As Integer
 		Dim Modulo11Retorno As String
 		Dim strNossoNumDVNum As String
@@ -324,12 +324,13 @@ Partial Public Class GerFinanceiro
 
 	''' <summary>
 	''' On a match this writes formaPgto into the caller's Parc_ProcInfo, and the result is decided
-	''' from that field.
+	''' by whether a match was found.
 	''' </summary>
 	Public Function ValidarFormaPagamento(dadosParcProc As Repositorio.Parc_ProcInfo, formaPgto As String) As ResultadoExecucao
 		Dim objResult As New ResultadoExecucao
 		Dim objFormasPagto As New FormasPagamento
 		Dim msgErro As String = String.Empty
+		Dim encontrado As Boolean = False
 
 
 		Try
@@ -337,12 +338,13 @@ Partial Public Class GerFinanceiro
 			For Each formaPagto In objFormasPagto.RetornarFormasPagamento().ToList()
 				If dadosParcProc.BanContParc_proc = formaPagto.Banco AndAlso formaPgto = formaPagto.FormaPgtoEletronico.ToString Then
 					dadosParcProc.TipopagParc_proc = formaPgto
+					encontrado = True
 					Exit For
 				End If
 			Next
 
 
-			If dadosParcProc.TipopagParc_proc <> formaPgto Then
+			If Not encontrado Then
 				objResult.Sucesso = False
 				objResult.AddMensagem("O banco do processo não possui a forma de pagamento.")
 				Return objResult
