@@ -157,7 +157,7 @@ Partial Public Class GerFinanceiro
                         If Dbl(rsTriProc.Fields("NumTri_Tvp").Value) = 0 Then 'PROCESSO SEM TRIBUTO VINCULADO
                             ' Unlike the listing above, strMsgLog is replaced here, not appended
                             ' to.
-                            strMsgLog = MontarCabLogProc(rsTriProc.Fields("Empresa_Proc").Value, rsTriProc.Fields("Obra_Proc").Value, rsTriProc.Fields("Num_Proc").Value, rsTriProc.Fields("NumParc_Proc").Value, rsTriProc.Fields("Grupo_Proc").Value) & "Existe(m) processo(s) do tipo Tributo que não esta(ão) vinculado(s) a um Tributo." & vbCrLf
+                            strMsgLog = MontarCabLogProc(rsTriProc.Fields("Empresa_Proc").Value, rsTriProc.Fields("Obra_Proc").Value, rsTriProc.Fields("Num_Proc").Value, rsTriProc.Fields("NumParc_Proc").Value, rsTriProc.Fields("Grupo_Proc").Value & "") & "Existe(m) processo(s) do tipo Tributo que não esta(ão) vinculado(s) a um Tributo." & vbCrLf
                             If blnAlerta Then
                                 rtn.Sucesso = False
                                 rtn.AddMensagem(strMsgLog)
@@ -167,7 +167,7 @@ Partial Public Class GerFinanceiro
                         ' Status 0 means pending; the first pending tax found ends the check with
                         ' a failure.
                         If strStatusTrib = 0 Then
-                            strMsgLog = MontarCabLogProc(rsTriProc.Fields("Empresa_Proc").Value, rsTriProc.Fields("Obra_Proc").Value, rsTriProc.Fields("Num_Proc").Value, rsTriProc.Fields("NumParc_Proc").Value, rsTriProc.Fields("Grupo_Proc").Value) & "O Tributo (" & rsTriProc.Fields("NumTri_Tvp").Value & ") vinculado a algum(ns) processo(s) que esta(ão) sendo enviado(s), encontra-se com status (0-Pendente)." & vbCrLf
+                            strMsgLog = MontarCabLogProc(rsTriProc.Fields("Empresa_Proc").Value, rsTriProc.Fields("Obra_Proc").Value, rsTriProc.Fields("Num_Proc").Value, rsTriProc.Fields("NumParc_Proc").Value, rsTriProc.Fields("Grupo_Proc").Value & "") & "O Tributo (" & rsTriProc.Fields("NumTri_Tvp").Value & ") vinculado a algum(ns) processo(s) que esta(ão) sendo enviado(s), encontra-se com status (0-Pendente)." & vbCrLf
                             If blnAlerta Then
                                 rtn.Sucesso = False
                                 rtn.AddMensagem(strMsgLog)
