@@ -388,6 +388,7 @@ Partial Public Class GerFinanceiro
             ' succeeded.
             If (Not String.IsNullOrEmpty(mensagemValidacoes.ToString())) Then
                 resultado.Sucesso = False
+                resultado.LimparMensagem()
                 resultado.AddMensagem(mensagemValidacoes)
             End If
 
@@ -426,9 +427,7 @@ Partial Public Class GerFinanceiro
             valorParcelaAGravar = 0
             For Each itemParcela In listaParcelas
                 ' Only the first grouped month that also appears in the maintenance list sets this
-                ' value. Every later month check gets that same figure, so a second month never
-                ' adds its own total. For example, if the first matching month nets 155, then 155
-                ' is sent for every month.
+                ' starting value. Each month check below replaces it with that month's own total.
                 If listaParcelasManutencao.FindAll(Function(x) x.DtPagParc_Proc.ToString("MM/yyyy") = itemParcela.DtPagParc_Proc.ToString("MM/yyyy")).Count > 0 Then
                     valorParcelaAGravar = MetodosGerais.Dbl(itemParcela.ValorParc_Proc)
                     Exit For
@@ -458,6 +457,7 @@ Partial Public Class GerFinanceiro
                     ' The month is sent as a day-first string. For example, an item in month 07 of
                     ' year 2030 is sent as "01/07/2030".
                     mesAno = "01/" + item.DtPagParc_Proc.ToString("MM/yyyy")
+                    valorParcelaAGravar = MetodosGerais.Dbl(listaParcelas.Where(Function(x) x.DtPagParc_Proc.ToString("MM/yyyy") = item.DtPagParc_Proc.ToString("MM/yyyy")).Sum(Function(x) x.ValorParc_Proc))
                     resultado = gerDesembolso.VerificarDesembolsoObra(item.Empresa_proc, item.Obra_Proc, mesAno, totalParcela, valorParcelaAGravar)
                     ' The first month that fails stops the loop, and its result is returned. Later
                     ' months are not checked.
@@ -517,7 +517,7 @@ Partial Public Class GerFinanceiro
                     ' ### Caso existe atendimento vinculado no primeiro e segundo processo, verifica se possui vinculo com atendimento em outro registro validação ###
                     ' ################################################################################################################################################
                     If parcela.RowCount > 0 Then
-                        If listaAtendimentosPaiOrigem.FindAll(Function(x) x.NumAtd_app = parcela.NumAtd_app).ToList.Count > 0 Then
+                        If listaAtendimentosPaiOrigem.FindAll(Function(x) x.NumAtd_app = parcela.NumAtd_app).ToList.Count = 0 Then
                             resultado.Sucesso = False
                             resultado.AddMensagem($"Não é possível agrupar os processos, pois uma das parcelas possui vínculo com atendimento {parcela.GetColumn("NumAtd_app")}.")
 
