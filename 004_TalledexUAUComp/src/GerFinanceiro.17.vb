@@ -283,10 +283,22 @@ Partial Public Class GerFinanceiro
                                       AND NumProc_acd = {4} 
                                       AND NumParc_acd = {5} 
                                       AND Numero_Acd = {6}
-                                      AND Tipo_acd = 1 ", numParcela, numSeq, parcela.Empresa_proc, Replace(parcela.Obra_Proc, "'", "''"), parcela.Num_Proc, parcela.NumParc_Proc, acrescDesc_ProcInfo.Numero_acd))
+                                      AND Tipo_acd = 1 ", numParcela, -numSeq, parcela.Empresa_proc, Replace(parcela.Obra_Proc, "'", "''"), parcela.Num_Proc, parcela.NumParc_Proc, acrescDesc_ProcInfo.Numero_acd))
                     numSeq = numSeq + 1
                 Next
 
+            Next
+
+            ' New numbers are first written negated so no later update matches a row already
+            ' moved; the sign is restored here once every row has been renumbered.
+            For Each parcela In listaParcelas
+                sql.AppendLine(String.Format(" UPDATE AcrescDesc_Proc SET Numero_Acd = -Numero_Acd
+                                      WHERE Empresa_acd = {0} 
+                                      AND Obra_acd = '{1}' 
+                                      AND NumProc_acd = {2} 
+                                      AND NumParc_acd = {3} 
+                                      AND Numero_Acd < 0
+                                      AND Tipo_acd = 1 ", parcela.Empresa_proc, Replace(parcela.Obra_Proc, "'", "''"), parcela.Num_Proc, numParcela))
             Next
 
             If Not String.IsNullOrEmpty(sql.ToString) Then
