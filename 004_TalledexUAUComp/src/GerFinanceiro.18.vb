@@ -48,11 +48,11 @@ Partial Public Class GerFinanceiro
                                                     AND Numero_Acd = {6} 
                                                     AND Tipo_Acd = 1 ",
                                         parcela.NumParc_Proc,
-                                        parcela.ValorParc_Proc,
+                                        parcela.ValorParc_Proc.ToString(System.Globalization.CultureInfo.InvariantCulture),
                                         parcela.Empresa_proc,
                                         Replace(parcela.Obra_Proc, "'", "''"),
                                         acrescDescProc.GetColumn("NumProc_acd"),
-                                        parcela.NumParc_Proc,
+                                        acrescDescProc.GetColumn("NumParc_acd"),
                                         acrescDescProc.GetColumn("NumeroFilho_acd"))
 
                     acrescDescProc.ExecuteSql(sql)
@@ -397,7 +397,7 @@ Partial Public Class GerFinanceiro
                 'Pega o processo pai do processo vinculado
                 numProcPai = gerProcessoPagamento.BuscarProcessoPai(item.Empresa_Proc, obra, item.Num_Proc)
                 'Consulta o valor do processo
-                parcProc = gerProcessoPagamento.ConsultarParcProcPorProcessos(item.Empresa_Proc, obra, CStr(item.Num_Proc))
+                parcProc = gerProcessoPagamento.ConsultarParcProcPorProcessos(item.Empresa_Proc, obra, CStr(numProcPai))
 
                 If parcProc.RowCount > 0 Then
                     ' When no row is found, parcProcPai keeps the previous item's value, or 0 for
@@ -420,7 +420,7 @@ Partial Public Class GerFinanceiro
                                             numDesc,
                                             numProcPai,
                                             parcProcPai,
-                                            item.ValorParc_Proc,
+                                            item.ValorParc_Proc.ToString(System.Globalization.CultureInfo.InvariantCulture),
                                             item.Num_Proc,
                                             item.NumParc_Proc))
 
