@@ -50,10 +50,11 @@ Partial Public Class GerFinanceiro
             Call CarregarListaTarifaAuditoria(lista)
         End If
         If lista IsNot Nothing Then
-            ' Every pass accepts only rows whose Banco_tac is null, and a null category column
-            ' never matches.
+            ' The first pass accepts only a row for this bank; the later passes accept only rows
+            ' whose Banco_tac is null, and a null category column never matches.
             tarifaAudit = lista.Find(Function(x) Not x.IsColumnNull("NumCatLancExt_tac") AndAlso x.NumCatLancExt_tac = cod AndAlso
-                                                 x.IsColumnNull("Banco_tac"))
+                                                 Not x.IsColumnNull("HistlancExtrato_tac") AndAlso x.HistlancExtrato_tac = desc AndAlso
+                                                 Not x.IsColumnNull("Banco_tac") AndAlso x.Banco_tac = banco)
             If tarifaAudit Is Nothing Then
                 tarifaAudit = lista.Find(Function(x) Not x.IsColumnNull("NumCatLancExt_tac") AndAlso x.NumCatLancExt_tac = cod AndAlso
                                                      Not x.IsColumnNull("HistlancExtrato_tac") AndAlso x.HistlancExtrato_tac = desc AndAlso
