@@ -17,8 +17,8 @@ Partial Public Class GerFinanceiro
             strChaveProcTxt = strChaveProcTxt & strObraTxt & Space(5 - Len(strObraTxt & ""))
             strChaveProcTxt = strChaveProcTxt & Format(intNumProcTxt, "0000000") & Format(intNumParcProcTXT, "000")
 
-            ReDim vetStrChave(0, vetStrChave.GetUpperBound(1) + 1)
-            vetStrChave(vetStrChave.GetUpperBound(1)) = strChaveProcTxt
+            ReDim Preserve vetStrChave(0, vetStrChave.GetUpperBound(1) + 1)
+            vetStrChave(0, vetStrChave.GetUpperBound(1)) = strChaveProcTxt
         Catch ex As Exception
             Throw
         End Try
@@ -65,9 +65,9 @@ Partial Public Class GerFinanceiro
     Public Function AtualizaDadosFluxoSecuritizacao(lngEmpresa As Long, strObra As String, lngNumProc As Long) As String
         Dim strSql As String
         strSql = " UPDATE SecuritizacaoFluxoPGTO SET   " & vbCrLf & _
-                 "  ValorPrincipalPagoMes_sfp = (ValorPrincipalPago / ValorBruto) * ValorBruto,    " & vbCrLf & _
-                 "  ValorJurosPagoMes_sfp = (ValorJurosPago / ValorBruto) * ValorBruto, " & vbCrLf & _
-                 "  ValorCorrecaoPagoMes_sfp = (ValorCorrecaoPago / ValorBruto) * ValorBruto,   " & vbCrLf & _
+                 "  ValorPrincipalPagoMes_sfp = ISNULL(ValorPrincipalPago / NULLIF(ValorDevido, 0), 0) * ValorBruto,    " & vbCrLf & _
+                 "  ValorJurosPagoMes_sfp = ISNULL(ValorJurosPago / NULLIF(ValorDevido, 0), 0) * ValorBruto, " & vbCrLf & _
+                 "  ValorCorrecaoPagoMes_sfp = ISNULL(ValorCorrecaoPago / NULLIF(ValorDevido, 0), 0) * ValorBruto,   " & vbCrLf & _
                  "  ValorMultaPagoMes_sfp = ValorMulta,  " & vbCrLf & _
                  "  ValorJurosAtrPagoMes_sfp = ValorJurosAtr, " & vbCrLf & _
                  "  ValorTotalPagoMes_sfp =  ValorLiquido,  " & vbCrLf & _
@@ -381,8 +381,11 @@ Partial Public Class GerFinanceiro
                                 If strChaveArquivo = strChaveComparar Then
                                     strLinha = Mid(strLinha, 1, 277) & "A" & Mid(strLinha, 279)
                                     intContProcessado += 1
-                                    oSW.BaseStream.Seek(402 * (-1), SeekOrigin.Current)
+                                    Dim lngPosLeitura As Long = oFS.Position
+                                    oSW.BaseStream.Seek(402L * (intContlinha - 1), SeekOrigin.Begin)
                                     oSW.WriteLine(strLinha)
+                                    oSW.Flush()
+                                    oFS.Seek(lngPosLeitura, SeekOrigin.Begin)
                                     Exit For
                                 End If
                             Next
@@ -405,6 +408,7 @@ Partial Public Class GerFinanceiro
             strInsertParcSql = "INSERT INTO SequenciaParcelaProcesso (Empresa_pps, Obra_pps, NumProc_pps, NumParc_pps, NumSeqParcela_pps)" & vbCrLf
             strInsertParcSql = strInsertParcSql & _
                                " SELECT Empresa_proc, Obra_proc, Num_Proc, NumParc_proc, " & vbCrLf & _
+                               "    ISNULL((SELECT MAX(NumSeqParcela_pps) FROM SequenciaParcelaProcesso WHERE Empresa_pps = Empresa_proc AND Obra_pps = Obra_proc AND NumProc_pps = Num_Proc), 0) + " & vbCrLf & _
                                "    ROW_NUMBER() OVER (ORDER BY Empresa_proc, Obra_proc, Num_Proc, DtPagParc_Proc) AS Sequencia " & vbCrLf & _
                                " FROM ( SELECT Empresa_proc, Obra_proc, Num_Proc, NumParc_proc, DtPagParc_Proc " & vbCrLf & _
                                "       FROM parc_proc " & vbCrLf & _
