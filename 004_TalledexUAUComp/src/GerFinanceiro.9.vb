@@ -48,6 +48,8 @@ Partial Public Class GerFinanceiro
                                          AND NumProc_Hpro = {9}
                                          AND NumOc_Hpro = {10}) AS Parcelas", empresa, obraSql, processo, empresa, processo _
                                          , medicao, contrato, empresa, obraSql, processo, ordemCompra))
+            Else
+                sbQuery.Append(") AS Parcelas")
             End If
 
             parcProc.loadDefaultView(sbQuery.ToString())
