@@ -19,8 +19,8 @@ Partial Public Class GerCapacitacao
 
             oEmpresas.LoadByPrimaryKey(infoCapRh.Empresa_CapRH)
 
-            ' CGC_emp must hold at least nine characters or Substring throws. The eight characters
-            ' taken, starting at the second, are matched anywhere in other companies' CGC_emp, so
+            ' CGC_emp must hold at least eight characters or Substring throws. The first eight
+            ' characters, the CNPJ root, are matched anywhere in other companies' CGC_emp, so
             ' registrations of every company sharing that root are returned.
             sSql = "    SELECT " & vbNewLine &
                    "      CodPes_CapRH," & vbNewLine &
@@ -30,7 +30,7 @@ Partial Public Class GerCapacitacao
                    "INNER JOIN empresas" & vbNewLine &
                    "        ON Empresa_CapRH	=	Codigo_emp" & vbNewLine &
                    "     WHERE MatFunc_CapRh    = '" & Replace(infoCapRh.MatFunc_CapRh, "'", "''") & "'" & vbNewLine &
-                   "      AND CGC_emp Like '%" & oEmpresas.CGC_emp.Substring(1, 8) & "%'"
+                   "      AND CGC_emp Like '%" & oEmpresas.CGC_emp.Substring(0, 8) & "%'"
 
             ' When the record already exists, it is excluded so that editing it does not count its
             ' own registration number as a duplicate.
@@ -72,8 +72,8 @@ Partial Public Class GerCapacitacao
                 .AppendLine("            ON  Num_CapRH = CapRHTransferencia.NumCapRH_CapRhTra ")
 
                 .AppendLine(String.Format("WHERE  MatriculaOrigem_CapRhTra = '{0}' ", Replace(infoCapRh.MatFunc_CapRh, "'", "''")))
-                ' Same nine-character minimum and root match as in ValidaMatriculaPorRaizDeCNPJ.
-                .AppendLine(String.Format("       AND CGC_emp LIKE '%{0}%'  ", oEmpresas.CGC_emp.Substring(1, 8)))
+                ' Same eight-character minimum and root match as in ValidaMatriculaPorRaizDeCNPJ.
+                .AppendLine(String.Format("       AND CGC_emp LIKE '%{0}%'  ", oEmpresas.CGC_emp.Substring(0, 8)))
             End With
 
             rst = oCapacitacoes.LoadSqlRecordset(sSql.ToString())

@@ -104,14 +104,14 @@ Partial Public Class GerObras
 
             empr.LoadByPrimaryKey(empresa)
 
-            ' Substring(1, 8) takes eight characters starting at the second one, so CGC_emp must
-            ' have at least 9 characters or this throws. For example, "X12345678..." gives the
+            ' Substring(0, 8) takes the first eight characters, the CNPJ root, so CGC_emp must
+            ' have at least 8 characters or this throws. For example, "12345678000190" gives the
             ' pattern "%12345678%". Sites come back when they have this CEI and a company whose
             ' CGC contains that part.
             sqlObras = "SELECT obras.Empresa_obr, obras.cod_obr, obras.CEI_obr " _
                                 & "FROM empresas INNER JOIN Obras ON obras.Empresa_obr = empresas.Codigo_emp " _
                                 & "WHERE obras.CEI_obr = '" & Replace(cei, "'", "''") & "'  " _
-                                & " AND CGC_emp like '%" & empr.CGC_emp.Substring(1, 8) & "%'"
+                                & " AND CGC_emp like '%" & empr.CGC_emp.Substring(0, 8) & "%'"
             Return obras.LoadSqlRecordset(sqlObras)
 
         Catch ex As Exception
@@ -129,11 +129,11 @@ Partial Public Class GerObras
 
             ' Same query as ConsultaObrasPorCEIeRaizCNPJ with NOT LIKE: sites carrying this CEI
             ' under companies whose CGC does not contain the eight characters taken from the given
-            ' company. The same minimum length of 9 applies to CGC_emp.
+            ' company. The same minimum length of 8 applies to CGC_emp.
             sqlObras = "SELECT obras.Empresa_obr, obras.cod_obr, obras.CEI_obr " _
                                 & "FROM empresas INNER JOIN Obras ON obras.Empresa_obr = empresas.Codigo_emp " _
                                 & "WHERE obras.CEI_obr = '" & Replace(cei, "'", "''") & "'  " _
-                                & " AND CGC_emp not like '%" & empr.CGC_emp.Substring(1, 8) & "%'"
+                                & " AND CGC_emp not like '%" & empr.CGC_emp.Substring(0, 8) & "%'"
             Return obras.LoadSqlRecordset(sqlObras)
 
         Catch ex As Exception
@@ -148,11 +148,11 @@ Partial Public Class GerObras
 
             empr.LoadByPrimaryKey(empresa)
 
-            ' Every site of every company whose CGC contains the eight characters from position 2
-            ' of this company's CGC_emp. That includes this company's own sites.
+            ' Every site of every company whose CGC contains the first eight characters of this
+            ' company's CGC_emp. That includes this company's own sites.
             sqlObras = "SELECT obras.Empresa_obr, obras.cod_obr, obras.CEI_obr " _
                                 & "FROM empresas INNER JOIN Obras ON obras.Empresa_obr = empresas.Codigo_emp " _
-                                & "WHERE CGC_emp like '%" & empr.CGC_emp.Substring(1, 8) & "%'"
+                                & "WHERE CGC_emp like '%" & empr.CGC_emp.Substring(0, 8) & "%'"
             Return obras.LoadSqlRecordset(sqlObras)
 
         Catch ex As Exception
