@@ -921,7 +921,7 @@ Public Class GerCargoEmpresa
                 .AppendLine(String.Format("AND CodCargo_HCarEmp = '{0}'", Replace(codigoCargo, "'", "''")))
                 .AppendLine(String.Format("AND (DataInicio_HCarEmp <= '{0}'",
                                             Format(dataInicio, "MM/dd/yyyy")))
-                .AppendLine(String.Format("AND DataTermino_HCarEmp >= '{0}'",
+                .AppendLine(String.Format("AND (DataTermino_HCarEmp >= '{0}' OR DataTermino_HCarEmp IS NULL)",
                                             Format(dataInicio, "MM/dd/yyyy")) & ")")
                 .AppendLine("ORDER BY Num_HCarEmp DESC")
             End With
@@ -1059,6 +1059,7 @@ Public Class GerCargoEmpresa
 
             ' The same cargoEmpresa object is reused for every pair. That is why every field,
             ' including the nullable end date and attachments, is reset on each pass.
+            resultado.Sucesso = True
             For Each empresa In _listaEmpresas
                 For Each cargo In _listaCargos
                     With cargoEmpresa
@@ -1079,13 +1080,13 @@ Public Class GerCargoEmpresa
                         .UsrAlt_CarEmp = usuario
                         .DataAlt_CarEmp = Date.Now
                     End With
-                    ' resultado is replaced on every pass, so the returned value and its messages
-                    ' reflect the last pair only.
-                    resultado = Me.GravarCargoEmpresa(cargoEmpresa, usuario)
-                    If Not resultado.Sucesso Then
+                    ' Failures of every pair are gathered into resultado, so any failed pair
+                    ' makes the whole run report failure with its messages.
+                    Dim resultadoPar As ResultadoExecucao = Me.GravarCargoEmpresa(cargoEmpresa, usuario)
+                    If Not resultadoPar.Sucesso Then
+                        resultado.Sucesso = False
+                        resultado.AddMensagem(resultadoPar.Mensagem)
                         resultado.AddMensagem(String.Format("Erro ao duplicar o cargo {0} para a empresa {1}.", cargoEmpresa.CodCargo_CarEmp & " (" & cargoEmpresa.Descr_CarEmp & ")", CInt(cargoEmpresa.CodEmp_CarEmp) & " (" & empresa.Desc_emp & ")"))
-                    Else
-                        resultado.Sucesso = True
                     End If
                 Next
             Next
