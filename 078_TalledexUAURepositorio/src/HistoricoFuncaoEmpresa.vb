@@ -286,7 +286,7 @@ Public Class HistoricoFuncaoEmpresa
                 .AppendLine("AND CodEmp_HFunEmp = " & codigoEmpresa)
                 .AppendLine("AND NumFunc_HFunEmp = " & numeroFuncao)
                 .AppendLine(String.Format("AND (DataInicio_HFunEmp <= '{0}'", Format(dataInicio, "MM/dd/yyyy")))
-                .AppendLine(String.Format("AND DataTermino_HFunEmp >= '{0}'", Format(dataInicio, "MM/dd/yyyy")) & ")")
+                .AppendLine(String.Format("AND (DataTermino_HFunEmp >= '{0}' OR DataTermino_HFunEmp IS NULL)", Format(dataInicio, "MM/dd/yyyy")) & ")")
                 .AppendLine("ORDER BY Num_HFunEmp DESC")
 
             End With
