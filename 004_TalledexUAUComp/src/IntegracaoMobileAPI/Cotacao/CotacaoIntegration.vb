@@ -92,10 +92,10 @@ Namespace IntegracaoMobileAPI.Cotacao
                                      End If
                                  End Sub)
 
-                ' Parallel adds arrive in completion order. Sorting by Row puts the result back in
-                ' the order the query produced.
+                ' Parallel adds arrive in completion order. The query does not return Row, so the
+                ' result is sorted by DataCotacao, newest first, as the query's Row numbering is.
                 If (lstretorno.Count() > 0) Then
-                    lstretorno = lstretorno.OrderBy(Function(x) x.Row).ToList
+                    lstretorno = lstretorno.OrderByDescending(Function(x) x.DataCotacao).ToList
                 End If
 
                 Return lstretorno
