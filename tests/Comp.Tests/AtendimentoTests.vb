@@ -65,4 +65,32 @@ Public Class AtendimentoTests
 
         Assert.Equal(New Date(2024, 3, 5, 14, 30, 0), CDate(_banco.Consultar("SELECT DataCad_nvau FROM NovidadeVersaoValtevoUsuario WHERE NumTarefa_nvau = 17100 AND UsrCad_nvau = 'nov17100'")))
     End Sub
+
+    ''' <summary>
+    ''' A ticket linked to every installment of a process (GerAtendimento.VerificarSeProcessosPossuemAtendimentosDiferentes,
+    ''' behind the grouping of processes) is not reported as differing.
+    ''' </summary>
+    <Fact>
+    Public Sub TicketLigadoATodasAsParcelasNaoEhDiferente()
+        For Each parcela In {1, 2}
+            _banco.Executar($"INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, ValorParc_Proc) VALUES (27950, 'A2795', 1, {parcela}, 10)")
+            _banco.Executar($"INSERT INTO AtendimentoParcProc (NumAtd_app, Num_app, EmpresaParcProc_app, ObraParcProc_app, NumProc_app, NumParcProc_app) VALUES (27950, {parcela}, 27950, 'A2795', 1, {parcela})")
+        Next
+        Assert.Equal("", New Talledex.UAU.Comp.GerAtendimento().VerificarSeProcessosPossuemAtendimentosDiferentes(27950, "A2795", "1"))
+    End Sub
+
+    ''' <summary>
+    ''' Instalments 1 and 2 of a process both linked to ticket 24970 may be grouped (GerFinanceiro.ValidarProcVinculoAtendimento,
+    ''' behind the instalment maintenance); adding instalment 3, linked to ticket 24971, is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasDoMesmoAtendimentoPodemSerAgrupadas()
+        _banco.Executar("INSERT INTO AtendimentoParcProc (NumAtd_app, Num_app, EmpresaParcProc_app, ObraParcProc_app, NumProc_app, NumParcProc_app) " &
+                        "VALUES (24970, 1, 24970, '24970', 1, 1), (24970, 2, 24970, '24970', 1, 2), (24971, 1, 24970, '24970', 1, 3)")
+        Dim parcela = Function(n As Integer) New Talledex.UAU.Repositorio.Parc_ProcInfo With {.Empresa_proc = 24970, .Obra_Proc = "24970", .Num_Proc = 1, .NumParc_Proc = n}
+        Dim ger As New Talledex.UAU.Comp.GerFinanceiro()
+
+        Assert.True(ger.ValidarProcVinculoAtendimento(New List(Of Talledex.UAU.Repositorio.Parc_ProcInfo) From {parcela(1), parcela(2)}).Sucesso)
+        Assert.False(ger.ValidarProcVinculoAtendimento(New List(Of Talledex.UAU.Repositorio.Parc_ProcInfo) From {parcela(1), parcela(3)}).Sucesso)
+    End Sub
 End Class

@@ -91,4 +91,38 @@ Public Class FolhaTests
         Assert.Equal({"M24521 24521 24520 F245"}, ger.ValidarConsistenciaFuncionariosEmpresas(pedido).Select(Function(f) $"{f.Item2} {f.Item4} {f.Item5} {f.Item6}"))
         Assert.Equal({"24520245200 M24521"}, ger.ConsultarFuncionariosEmpresas(pedido).Select(Function(f) $"{f.Item1} {f.Item2}"))
     End Sub
+
+    ''' <summary>
+    ''' Cancelling a hiring (GerCapacitacao.AlteraProvDescFuncFuncionario, behind ValidaCancelamentoAdmissao) touches only
+    ''' that employee's pay items: the one with a confirmed S1010 is deactivated, the one without is deleted, and another
+    ''' employee holding the same codes keeps both, active.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelamentoDaAdmissaoSoMexeNasRubricasDoFuncionario()
+        _banco.Executar("INSERT INTO ProvDescFunc (CodEmp_PDFunc, CodProvDesc_PDFunc, NumCapRH_PDFunc, AtInat_PDFunc) VALUES " &
+                        "(1305, 130, 13050, 0), (1305, 131, 13050, 0), (1305, 130, 13051, 0), (1305, 131, 13051, 0)")
+        _banco.Executar("INSERT INTO EventoConfirmado (CodEmp_evtc, NumSeq_evtc, CodTipo_evtc, IdRegistro_evtc, AtInat_evtc) " &
+                        "VALUES (1305, 13050, 'S1010', '1305|130-1305-13050', 1)")
+
+        Call New Talledex.UAU.Comp.GerCapacitacao().AlteraProvDescFuncFuncionario("13050", 1305)
+
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT AtInat_PDFunc FROM ProvDescFunc WHERE NumCapRH_PDFunc = 13050 AND CodProvDesc_PDFunc = 130")))
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM ProvDescFunc WHERE NumCapRH_PDFunc = 13050 AND CodProvDesc_PDFunc = 131")))
+        Assert.Equal(2, CInt(_banco.Consultar("SELECT COUNT(*) FROM ProvDescFunc WHERE NumCapRH_PDFunc = 13051 AND AtInat_PDFunc = 0")))
+    End Sub
+
+    ''' <summary>
+    ''' The registration valid at a date (GerCapacitacao.RetornarMatriculaNoTempo, used by the reintegration check): an
+    ''' employee now M3, transferred on 10/01/2023 (before it M1) and on 10/06/2023 (before it M2), had M1 in December
+    ''' 2022, M2 in March 2023 and M3 in August 2023.
+    ''' </summary>
+    <Fact>
+    Public Sub MatriculaNoTempoEADaTransferenciaSeguinte()
+        _banco.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, MatFunc_CapRh, Empresa_CapRH, Obra_CapRH) VALUES (31057, 31057, 'M3', 31057, 'F310')")
+        _banco.Executar("INSERT INTO CapRHTransferencia (NumCapRH_CapRhTra, NumSeq_CapRhTra, EmpOrigem_CapRhTra, ObraOrigem_CapRhTra, EmpDestino_CapRhTra, ObraDestino_CapRhTra, DataInicio_CapRhTra, TipoAdmOrigem_CapRhTra, TipoAdmDestino_CapRhTra, MatriculaOrigem_CapRhTra, ESocial_CapRhTra, TipoTrans_CapRhTra) " &
+                        "VALUES (31057, 1, 31057, 'F310', 31057, 'F310', '2023-01-10', 1, 2, 'M1', 1, 1), (31057, 2, 31057, 'F310', 31057, 'F310', '2023-06-10', 2, 3, 'M2', 1, 1)")
+        Dim ger As New Talledex.UAU.Comp.GerCapacitacao()
+
+        Assert.Equal({"M1", "M2", "M3"}, {#2022-12-01#, #2023-03-01#, #2023-08-01#}.Select(Function(d) ger.RetornarMatriculaNoTempo(31057, d)))
+    End Sub
 End Class

@@ -292,4 +292,19 @@ Public Class ObrasTests
         End Using
         Assert.Equal({"SA 2 SB 2"}, ligadas.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(" ", r.ItemArray)))
     End Sub
+
+    ''' <summary>GerEmpresas.ConsultaEmpresaPorRaizCNPJ: the companies whose CNPJ has the same first eight digits, not another root.</summary>
+    <Fact>
+    Public Sub EmpresasDaMesmaRaizDeCnpjSaoSoAsDeMesmosOitoPrimeirosDigitos()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (24770, 'Matriz 24770', '24770000000100'), (24771, 'Filial 24771', '24770000000200'), (24772, 'Outra 24772', '14770000000100')")
+        Using empresas As New Talledex.UAU.Comp.GerEmpresas
+            Dim rs = empresas.ConsultaEmpresaPorRaizCNPJ(24770)
+            Dim codigos As New List(Of String)
+            While Not rs.EOF
+                codigos.Add(CStr(rs.Fields("Codigo_emp").Value))
+                rs.MoveNext()
+            End While
+            Assert.Equal({"24770", "24771"}, codigos.OrderBy(Function(c) c))
+        End Using
+    End Sub
 End Class

@@ -99,4 +99,18 @@ Public Class RequisicaoEstoqueTests
         Assert.False(resultado.Sucesso)
         Assert.Equal("A entrega dos itens desta requisição já foi confirmada anteriormente.", resultado.Mensagem)
     End Sub
+
+    ''' <summary>A stock row made for order zero (GerEstoque.GravarFEstoque) is written with a null purchase order.</summary>
+    <Fact>
+    Public Sub EstoqueSemOrdemDeCompraGravadoComOrdemNula()
+        Dim estoque As New GerEstoque()
+        Try
+            Dim info = estoque.RetornarInfoFEstoque(22931, 1, 7, "R2293", 5, "I2293", 3, 2.5, 0, 1, 0)
+
+            Assert.True(estoque.GravarFEstoque(info).Sucesso)
+            Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM FEstoque WHERE Empresa_est = 22931 AND NumEst_Est = 1 AND NumOC_Est IS NULL")))
+        Finally
+            Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
+        End Try
+    End Sub
 End Class

@@ -215,4 +215,15 @@ Public Class VendasTests
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The instalment count of a group (GerCustas.RetornarQuantidadeParcelasDoGrupo) adds the open and the received ones,
+    ''' also when both counts are equal: 3 open and 3 received give 6.
+    ''' </summary>
+    <Fact>
+    Public Sub QuantidadeDeParcelasDoGrupoSomaAbertasERecebidasIguais()
+        _banco.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, TotParc_Prc, GrupoParc_Prc) VALUES (32757, 'G5Q', 1, 1, 'P', 1, 6, 1), (32757, 'G5Q', 1, 2, 'P', 2, 6, 1), (32757, 'G5Q', 1, 3, 'P', 3, 6, 1)")
+        _banco.Executar("INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, ParcType_Rec, TotParc_Rec, GrupoParc_Rec) VALUES (32757, 'G5Q', 1, 4, 'P', 4, 'P', 6, 1), (32757, 'G5Q', 1, 5, 'P', 5, 'P', 6, 1), (32757, 'G5Q', 1, 6, 'P', 6, 'P', 6, 1)")
+        Assert.Equal(6, New Talledex.UAU.Comp.GerCustas().RetornarQuantidadeParcelasDoGrupo(32757, "G5Q", 1, "P", 1))
+    End Sub
 End Class
