@@ -263,7 +263,7 @@ Partial Public Class GerFinanceiro
                         Exit Do
                     End If
 
-                Loop Until LCase(lTipoChqAlt) <> LCase(rsProc.Fields("ChqNome_Proc").Value) Or lBanco <> rsProc.Fields("banContParc_Proc").Value Or strConta <> rsProc.Fields("Conta_Proc").Value Or FormataDataDebitoConta(dtMovimentacao) <> FormataDataDebitoConta(rsProc.Fields("DtPagParc_Proc").Value) Or strItem <> rsProc.Fields("Empresa_Proc").Value Or intTipoDoc <> rsProc.Fields("TipoDoc").Value
+                Loop Until LCase(lTipoChqAlt) <> LCase(rsProc.Fields("ChqNome_Proc").Value) Or lBanco <> rsProc.Fields("banContParc_Proc").Value Or strConta <> rsProc.Fields("Conta_Proc").Value Or MetodosGerais.RInfoData(dtMovimentacao).Date <> MetodosGerais.RInfoData(rsProc.Fields("DtPagParc_Proc").Value).Date Or strItem <> rsProc.Fields("Empresa_Proc").Value Or intTipoDoc <> rsProc.Fields("TipoDoc").Value
 
                 pTotalProc = pTotalNotasProcesso
                 strSql = GravaExtrato(strItem, lBanco, strConta, strNumControl, pDataBaseCaixa, 9, "Débito em C/C", pTotalProc, usuario, False)
@@ -341,12 +341,6 @@ Partial Public Class GerFinanceiro
             Throw
         End Try
 
-    End Function
-
-    Private Function FormataDataDebitoConta(ByVal valor As Object) As String
-        Dim dt As Date
-        Date.TryParse(Convert.ToString(valor), dt)
-        Return dt.ToString("dd/MM/yyyy")
     End Function
 
 #End Region
