@@ -18,10 +18,10 @@ Partial Public Class GerBanco
         '************************************************************
         Dim strTexto As String = ""
 
-        ' The two settled codes are compared after Trim. A padded value such as " 00" still takes
-        ' this branch.
-        If Trim(strErro) = "00" Or Trim(strErro) = "03" Then
-            If Trim(strErro) = "00" Then
+        ' The code is trimmed once here, so a padded value such as " 00" still takes this branch.
+        strErro = Trim(strErro)
+        If strErro = "00" Or strErro = "03" Then
+            If strErro = "00" Then
                 'Crédito ou Débito Efetivado
                 strTexto = "00 - Crédito ou Débito Efetivado"
             Else
