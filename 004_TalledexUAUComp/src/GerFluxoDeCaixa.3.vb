@@ -266,6 +266,14 @@ Partial Public Class GerFluxoDeCaixa
             SQLExecutar.ExecuteSql(sb.ToString)
         End If
 
+        If oConfig.PlanejamentoDespesa = True Then
+            RaiseEvent StatusProcessamentoFluxoCaixa(52, "Buscando fluxo de planejamento de despesa...")
+            sb.Clear()
+            sb.Append(inicioExec.ToString)
+            sb.AppendLine(MontarConsultaPlanejamentoDespesa(EmpresaBancoConta, DataInicial, DataFinal, True))
+            SQLExecutar.ExecuteSql(sb.ToString)
+        End If
+
         If oConfig.ContasETributos = True Then
             RaiseEvent StatusProcessamentoFluxoCaixa(56, "Buscando fluxo de contas e tributos...")
             sb.Clear()
@@ -295,14 +303,6 @@ Partial Public Class GerFluxoDeCaixa
             sb.Clear()
             sb.Append(inicioExec.ToString)
             sb.AppendLine(MontarConsultaRequisicaoCompra(EmpresaBancoConta, DataInicial, DataFinal, True))
-            SQLExecutar.ExecuteSql(sb.ToString)
-        End If
-
-        If oConfig.PlanejamentoDespesa = True Then
-            RaiseEvent StatusProcessamentoFluxoCaixa(52, "Buscando fluxo de planejamento de despesa...")
-            sb.Clear()
-            sb.Append(inicioExec.ToString)
-            sb.AppendLine(MontarConsultaPlanejamentoDespesa(EmpresaBancoConta, DataInicial, DataFinal, True))
             SQLExecutar.ExecuteSql(sb.ToString)
         End If
 
