@@ -247,7 +247,7 @@ Partial Public Class GerFluxoDeCaixa
         ' and the ISNULL date above applies. CROSS APPLY drops them. Without FluxoDeCaixa the
         ' summary therefore counts reconciled deposits only when a type-1 statement row dated on
         ' or after dtmDataSaldo exists.
-        If blnDetalhamento = True Or FluxoDeCaixa = True Then
+        If FluxoDeCaixa = True Then
             stbSQL.AppendLine("     OUTER APPLY (SELECT Data_doc FROM Extrato With(NOLOCK) ")
         Else
             stbSQL.AppendLine("     CROSS APPLY (SELECT Data_doc FROM Extrato With(NOLOCK) ")
@@ -498,6 +498,8 @@ Partial Public Class GerFluxoDeCaixa
                     ' an empty account.
                     stbJoinGeral.AppendLine("   AND Banco = ISNULL(Banco_psi, 0) ")
                     stbJoinGeral.AppendLine("   AND Conta = ISNULL(Conta_psi, '') ")
+                Else
+                    stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_psi AS Empresa, ISNULL(Banco_psi, 0) AS Banco, ISNULL(Conta_psi, '') AS Conta) AS EmpBancoConta ")
                 End If
 
                 stbSQL.AppendLine(" SELECT Empresa, Banco, Conta, ")
@@ -538,6 +540,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_proc ")
                 stbJoinGeral.AppendLine("   AND Banco = banContParc_proc ")
                 stbJoinGeral.AppendLine("   AND Conta = Conta_proc ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_proc AS Empresa, banContParc_proc AS Banco, Conta_proc AS Conta) AS EmpBancoConta ")
             End If
             stbSQL.AppendLine("     SELECT Empresa, Banco, Conta, ")
 
@@ -572,6 +576,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_psi ")
                 stbJoinGeral.AppendLine("   AND Banco = ISNULL(Banco_psi, 0) ")
                 stbJoinGeral.AppendLine("   AND Conta = ISNULL(Conta_psi, '') ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_psi AS Empresa, ISNULL(Banco_psi, 0) AS Banco, ISNULL(Conta_psi, '') AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta, ")
@@ -606,6 +612,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_tri ")
                 stbJoinGeral.AppendLine("   AND Banco = ISNULL(Banco_tri, 0) ")
                 stbJoinGeral.AppendLine("   AND Conta = ISNULL(Conta_tri, '') ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_tri AS Empresa, ISNULL(Banco_tri, 0) AS Banco, ISNULL(Conta_tri, '') AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine("  SELECT Empresa, Banco, Conta,")
@@ -648,6 +656,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = EmpresaBanco_vdd ")
                 stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBanco_vdd, 0) ")
                 stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBanco_vdd, '') ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT EmpresaBanco_vdd AS Empresa, ISNULL(NumeroBanco_vdd, 0) AS Banco, ISNULL(ContaBanco_vdd, '') AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta, ")
@@ -694,6 +704,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = EmpresaBanco_ctrc ")
                 stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBanco_ctrc, 0) ")
                 stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBanco_ctrc, '') ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT EmpresaBanco_ctrc AS Empresa, ISNULL(NumeroBanco_ctrc, 0) AS Banco, ISNULL(ContaBanco_ctrc, '') AS Conta) AS EmpBancoConta ")
             End If
 
             ' The amount per row is commission + surcharge − discount.
@@ -731,6 +743,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = EmpresaBanco_ct ")
                 stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBanco_ct, 0) ")
                 stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBanco_ct, '') ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT EmpresaBanco_ct AS Empresa, ISNULL(NumeroBanco_ct, 0) AS Banco, ISNULL(ContaBanco_ct, '') AS Conta) AS EmpBancoConta ")
             End If
 
             ' Each ContaTributoParcela row is a separate installment with its own Vencimento_ctp.
@@ -773,6 +787,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_sdcc ")
                 stbJoinGeral.AppendLine("   AND Banco = Banco_sdcc ")
                 stbJoinGeral.AppendLine("   AND Conta = Conta_sdcc ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sdcc AS Empresa, Banco_sdcc AS Banco, Conta_sdcc AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine("  SELECT Empresa, Banco, Conta,")
@@ -839,6 +855,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_sec ")
                 stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBancoPg_obr, 0) ")
                 stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBancoPg_obr, '') ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sec AS Empresa, ISNULL(NumeroBancoPg_obr, 0) AS Banco, ISNULL(ContaBancoPg_obr, '') AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine(" SELECT Empresa, Banco, Conta,")
@@ -888,6 +906,8 @@ Partial Public Class GerFluxoDeCaixa
                     ' Without ISNULL, rows with a null bank or account never match a filter entry.
                     stbJoinGeral.AppendLine("   AND Banco = Banco_psi ")
                     stbJoinGeral.AppendLine("   AND Conta = Conta_psi ")
+                Else
+                    stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_psi AS Empresa, Banco_psi AS Banco, Conta_psi AS Conta) AS EmpBancoConta ")
                 End If
 
                 stbSQL.AppendLine("  SELECT Empresa, Banco, Conta, ")
@@ -926,6 +946,8 @@ Partial Public Class GerFluxoDeCaixa
                     stbJoinGeral.AppendLine("    ON Empresa = Empresa_sdcc ")
                     stbJoinGeral.AppendLine("   AND Banco = Banco_sdcc ")
                     stbJoinGeral.AppendLine("   AND Conta = Conta_sdcc ")
+                Else
+                    stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sdcc AS Empresa, Banco_sdcc AS Banco, Conta_sdcc AS Conta) AS EmpBancoConta ")
                 End If
 
                 stbSQL.AppendLine("      SELECT Empresa, Banco, Conta,")
@@ -994,6 +1016,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_sdcc ")
                 stbJoinGeral.AppendLine("   AND Banco = Banco_sdcc ")
                 stbJoinGeral.AppendLine("   AND Conta = Conta_sdcc ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sdcc AS Empresa, Banco_sdcc AS Banco, Conta_sdcc AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine("  SELECT Empresa, Banco, Conta, ")
@@ -1058,6 +1082,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbJoinGeral.AppendLine("    ON Empresa = Empresa_rec ")
                 stbJoinGeral.AppendLine("   AND Banco = NumeroBanco_pcb ")
                 stbJoinGeral.AppendLine("   AND Conta = ContaBanco_pcb ")
+            Else
+                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_rec AS Empresa, NumeroBanco_pcb AS Banco, ContaBanco_pcb AS Conta) AS EmpBancoConta ")
             End If
 
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta,")
