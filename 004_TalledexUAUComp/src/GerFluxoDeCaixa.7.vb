@@ -250,7 +250,7 @@ Partial Public Class GerFluxoDeCaixa
         ' with those values.
         Consulta.AppendLine("    Select ISNULL(EmpresaBanco_cpd, Empresa_cpd) AS Empresa_sdcc, ISNULL(NumeroBanco_cpd, 0) AS Banco_sdcc, ")
         Consulta.AppendFormat("         ISNULL(ContaBanco_cpd, '') AS Conta_sdcc, CAST((ValCustas_cpd) {0} AS NUMERIC(18,2)) AS Valor_sdcc, DataRepasse_cpd AS DataSaldo_sdcc, ", IIf(ValorCalculado, " * (-1) ", ""))
-        Consulta.AppendLine("           'Empresa : ' + CAST(Empresa_cpd AS VARCHAR) + ' - Produto: ' + CAST(Prod_cpd AS VARCHAR) + ' - Num.Per: ' + CAST(NumPer_cpd AS VARCHAR) +  ' - Número: ' + CAST(NumPer_cpd AS VARCHAR) AS Chave_sdcc ")
+        Consulta.AppendLine("           'Empresa : ' + CAST(Empresa_cpd AS VARCHAR) + ' - Produto: ' + CAST(Prod_cpd AS VARCHAR) + ' - Num.Per: ' + CAST(NumPer_cpd AS VARCHAR) +  ' - Número: ' + CAST(Num_cpd AS VARCHAR) AS Chave_sdcc ")
         Consulta.AppendLine("")
         Consulta.AppendLine("    FROM CustasProprietarioDivisao WITH(NOLOCK) ")
         ' With the LEFT JOIN, a division with no payment row is kept; so is one whose payment has
