@@ -449,7 +449,6 @@ Public Class GerFuncao
                 End With
             Else
                 With historicoFuncaoEmpresa
-                    .Alter(infoHistFuncaoEmpresa)
                     resultadoExecucao.Sucesso = False
                     resultadoExecucao.Mensagem = "Histórico não encontrado."
 
@@ -676,6 +675,7 @@ Public Class GerFuncao
                 Return resultadoExecucao
             End If
 
+            Dim houveFalha As Boolean = False
             For Each empresa As EmpresasInfo In _listaEmpresas
                 For Each funcao As FuncaoInfo In _listaFuncoes
                     ' The same info object is reused for every pair, so each field written is set
@@ -697,12 +697,15 @@ Public Class GerFuncao
                         .SetColumnNull(.ColumnNames.Anexos_FunEmp)
                     End With
 
-                    resultadoExecucao = Gravar(funcao, funcEmpresa, usuario)
-                    If Not resultadoExecucao.Sucesso Then
+                    Dim resultadoPar As ResultadoExecucao = Gravar(funcao, funcEmpresa, usuario)
+                    If Not resultadoPar.Sucesso Then
+                        houveFalha = True
+                        If Not String.IsNullOrEmpty(resultadoPar.Mensagem) Then
+                            resultadoExecucao.AddMensagem(resultadoPar.Mensagem)
+                        End If
                         resultadoExecucao.AddMensagem($"Erro ao duplicar a função {funcEmpresa.NumFunc_FunEmp & " (" & funcEmpresa.Descricao_FunEmp & ")"} para a empresa {funcEmpresa.CodEmp_FunEmp & " (" & empresa.Desc_emp & ")"}.")
-                    Else
-                        resultadoExecucao.Sucesso = True
                     End If
+                    resultadoExecucao.Sucesso = Not houveFalha
                 Next
             Next
             Return resultadoExecucao
@@ -977,7 +980,8 @@ Public Class GerFuncao
     ''' event.
     ''' </summary>
     Public Function AjustarHistoricoFuncaoAposEventoExclusao(infoFuncao As FuncaoInfo, infoFuncaoEmpresa As FuncaoEmpresaInfo, usuario As String, evento As EventoConfirmadoInfo) As ResultadoExecucao
-        Dim tx As TransactionMgr
+        Dim tx As TransactionMgr = Nothing
+        Dim transacaoIniciada As Boolean = False
         Try
             tx = TransactionMgr.ThreadTransactionMgr
             Dim infoHistorico = New HistoricoFuncaoEmpresaInfo
@@ -1000,6 +1004,7 @@ Public Class GerFuncao
                 infoHistorico = histFuncaoEmpresa.ConsultarUltimoHistoricoValidoPorData(infoFuncaoEmpresa.NumFunc_FunEmp, evento.CodEmp_evtc, evento.DataInicio_evtc, data_fim)
 
                 tx.BeginTransaction()
+                transacaoIniciada = True
 
                 infoHistorico.Acao_HFunEmp = evento.AcaoEvento_evtc
                 result = GravarHistoricoFuncaoEmpresa(infoHistorico)
@@ -1024,6 +1029,7 @@ Public Class GerFuncao
                 End If
 
                 tx.CommitTransaction()
+                transacaoIniciada = False
 
             Else
 
@@ -1043,6 +1049,9 @@ Public Class GerFuncao
             Return result
 
         Catch ex As Exception
+            If transacaoIniciada AndAlso tx IsNot Nothing Then
+                tx.RollbackTransaction()
+            End If
             Throw
         End Try
 
