@@ -1,4 +1,5 @@
 Option Compare Text
+Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' COM-visible. Gantt rows are kept in memory and located by RowIndex; changed rows are tracked
@@ -80,7 +81,7 @@ Public Class GerGanttProjeto
             For Each linha As DadosGantt In listaDados.FindAll(Function(x) Not String.IsNullOrEmpty(x.Predecessoras))
                 ' The result is the Ids followed by semicolons, such as "4;7;", or an empty string
                 ' when nothing matches.
-                If InStr(linha.Predecessoras, idItem.ToString) > 0 Then strIdsPred &= linha.Id & ";"
+                If Regex.IsMatch(linha.Predecessoras, "(?<!\d)" & idItem.ToString & "(?!\d)") Then strIdsPred &= linha.Id & ";"
             Next
             Return strIdsPred
         Catch ex As Exception
