@@ -1098,7 +1098,7 @@ Public Class GerGrupoExposicao
             ' characters give "57;47".
             If Not String.IsNullOrEmpty(stTecnicaMedicaoAnterior) AndAlso campos.Contains(stTecnicaMedicaoAnterior) Then
                 If 42 < 32 + (If(infoAnterior.IsColumnNull("TecnicaMedicao_gExpAg"), 0, infoAnterior.TecnicaMedicao_gExpAg.Length)) Then
-                    quebraColuna2 = $"{32 + infoAnterior.TecnicaMedicao_gExpAg.Length};{32 + infoAtual.TecnicaMedicao_gExpAg.Length}"
+                    quebraColuna2 = $"{32 + infoAnterior.TecnicaMedicao_gExpAg.Length};{32 + If(infoAtual.IsColumnNull("TecnicaMedicao_gExpAg"), 0, infoAtual.TecnicaMedicao_gExpAg.Length)}"
                 End If
             End If
 
