@@ -19,6 +19,7 @@ Public Class GerGrupoPatrimonio
 	Public Function ValidarGravacaoGrupoPatrimonio(InfoGrupoPat As GrupoPatrimonioInfo) As ResultadoExecucao
 
 		Dim InfoGrupo As New ResultadoExecucao
+		Dim DadosValidos As Boolean = True
 
 		Try
 
@@ -28,13 +29,15 @@ Public Class GerGrupoPatrimonio
 
 				If InfoGrupoPat.IsColumnNull(InfoGrupoPat.ColumnNames.Codigo_GrPat) Then
 					InfoGrupo.AddMensagem("O código do grupo de patrimônio deve ser informado. Verifique!")
+					DadosValidos = False
 				End If
 
 				If .IsColumnNull(InfoGrupoPat.ColumnNames.Descricao_GrPat) Then
 					InfoGrupo.AddMensagem("A descrição do grupo de patrimônio deve ser informada. Verifique!")
+					DadosValidos = False
 				End If
 
-				InfoGrupo.Sucesso = True
+				InfoGrupo.Sucesso = DadosValidos
 
 			End With
 
