@@ -118,8 +118,7 @@ Public Class GerHistoricoAtualizacoes
                     versao_hista As String,
                     tipoAcao_hista As TipoAcaoComponentes) As HistoricoAtualizacoes
 
-        ' Any database error returns Nothing instead of throwing, so callers have to test for
-        ' Nothing.
+        ' Any database error is rethrown to the caller.
         Try
             Dim BoHistoricoAtualizacoes As New HistoricoAtualizacoes
 
@@ -139,7 +138,7 @@ Public Class GerHistoricoAtualizacoes
             Return BoHistoricoAtualizacoes
 
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
 
     End Function
