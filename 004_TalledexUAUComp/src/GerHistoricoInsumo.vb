@@ -36,13 +36,12 @@ Public Class GerHistoricoInsumo
             .AppendLine("       ) AS TAB")
 
             If naoMostraInsumoSemCotacao = True Then
-                If IsDate(dataInicial) And IsDate(dataFinal) Then
-                    Date.TryParseExact(dataInicial, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dataIni)
-                    Date.TryParseExact(dataFinal, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dataFim)
+                If (Date.TryParseExact(dataInicial, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dataIni) OrElse Date.TryParse(dataInicial, dataIni)) AndAlso
+                   (Date.TryParseExact(dataFinal, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, dataFim) OrElse Date.TryParse(dataFinal, dataFim)) Then
 
-                    sbResultMeses.Append("'" & dataIni.ToString("MM/dd/yyyy") & ",")
+                    sbResultMeses.Append("'" & dataIni.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & ",")
                     For i As Integer = 1 To (dataFim.Month - dataIni.Month) + (12 * (dataFim.Year - dataIni.Year))
-                        sbResultMeses.Append(dataIni.AddMonths(i).ToString("MM/dd/yyyy") & ",")
+                        sbResultMeses.Append(dataIni.AddMonths(i).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & ",")
                     Next
                     Dim stringMeses As String = sbResultMeses.ToString.Trim()
                     sbResultMeses = New StringBuilder(stringMeses.Remove(stringMeses.Length - 1))
@@ -66,7 +65,7 @@ Public Class GerHistoricoInsumo
     Public Function consultaHistoricoInsumo(codigoInsumo As String, mostraInsumoSemCotacao As Boolean, dataInicial As Date, dataFinal As Date, ordenar As Boolean, usuarioLogado As String) As Talledex.UAU.DAL.UAUrecordset
         Dim sqlClient As New SqlClientEntity
 
-        Return sqlClient.LoadSqlRecordset(MontaConsultaHistoricoInsumo(codigoInsumo, mostraInsumoSemCotacao, dataInicial.ToString("dd/MM/yyyy"), dataFinal.ToString("dd/MM/yyyy"), ordenar, usuarioLogado))
+        Return sqlClient.LoadSqlRecordset(MontaConsultaHistoricoInsumo(codigoInsumo, mostraInsumoSemCotacao, dataInicial.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), dataFinal.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture), ordenar, usuarioLogado))
     End Function
 
     <System.Runtime.InteropServices.ComVisibleAttribute(False)>
@@ -318,7 +317,7 @@ Public Class GerHistoricoInsumo
                     .AppendLine("          ON UF_Forn = TabUF.value COLLATE SQL_Latin1_General_CP1_CI_AI ")
                 End If
                 .AppendLine("        WHERE ItensListaPrecoReferencia.NumLista_ilpr = " & numListaRef)
-                If dataInicio <> "NULL" And dataFim <> "NULL" Then
+                If dataInicio <> "NULL" And dataFim <> "NULL" And dataInicio <> "" And dataFim <> "" Then
                     .AppendFormat("AND Data_item BETWEEN {0} AND {1} ", dataInicio, dataFim)
                 End If
                 .AppendLine(" ) As TabAux ")
@@ -332,7 +331,7 @@ Public Class GerHistoricoInsumo
                 End If
                 .AppendLine("        WHERE (ht.Preco_Simc = MenorPreco OR ht.Preco_Simc = MaiorPreco) ")
                 .AppendLine("          AND ht.CodInsProc_Item = TabAux.CodInsProc_Item  ")
-                If dataInicio <> "NULL" And dataFim <> "NULL" Then
+                If dataInicio <> "NULL" And dataFim <> "NULL" And dataInicio <> "" And dataFim <> "" Then
                     .AppendFormat("AND ht.Data_item BETWEEN {0} AND {1} ", dataInicio, dataFim)
                 End If
                 .AppendLine(") TabUFHist ")
@@ -394,7 +393,7 @@ Public Class GerHistoricoInsumo
             Case 4
                 Return Now.Date.AddYears(-1).ToString(MascaraData)
             Case Else
-                Return CStr(Date.MinValue)
+                Return System.Data.SqlTypes.SqlDateTime.MinValue.Value.ToString(MascaraData)
 
         End Select
 
