@@ -130,6 +130,7 @@ Public Class GerHistoricosESocial
             historicoEmpresaInfo.IdRegistro_HistEmpEst = eventoConf.IdRegistro_evtc
 
             AdicionarHistoricoEmpresa(historicoEmpresaInfo)
+            resultadoExecucao.Sucesso = True
             Return resultadoExecucao
         Catch ex As Exception
             Throw
