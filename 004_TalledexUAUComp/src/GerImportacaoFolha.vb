@@ -871,7 +871,7 @@ Public Class GerImportacaoFolha
 							End If
 
 						Case "07"
-							If dadosImport.OptFGTS <> 2 Then
+							If dadosImport.OptFGTS <> 3 Then
 								resultado.AddMensagem("- Para a categoria do trabalhador: 07 - Menor Aprendiz – Lei nº 11.180/2005." & vbCrLf &
 													  "É obrigatório o preenchimento da opção 3 - Optante 2% para recolhimento do FGTS.")
 								resultado.Sucesso = False
@@ -1429,24 +1429,24 @@ Public Class GerImportacaoFolha
 
 			'EMPRESA/OBRA
 			repDePara = ConsultaDeParaImportaFolha(dadosImport.Empresa, "", "EmpresaFolha")
-			If repDePara.RowCount > 0 Then
+			If dadosImport.Empresa & "" <> "" AndAlso repDePara.RowCount > 0 Then
 				empresaDePara = repDePara.ValorPara_DPImpFol
 			Else
 				resultadoGeral.Sucesso = False
 				resultadoGeral.AddMensagem("- Valor DePara não cadastrado para a empresa " + dadosImport.Empresa)
 			End If
 
-			' CInt throws on a non-numeric Estagiario. ValidaRegistroParaImportar only records
-			' a message for that case and this method still runs afterwards, so such a record
-			' ends the import with an exception rather than a message.
-			If CInt(dadosImport.Estagiario) > 0 Then
+			' A non-numeric Estagiario is skipped here; ValidaRegistroParaImportar already
+			' records a message for that case, so such a record ends with a message rather
+			' than an exception.
+			If IsNumeric(dadosImport.Estagiario) AndAlso CInt(dadosImport.Estagiario) > 0 Then
 				If ConsultaDeParaImportaFolha(dadosImport.InstituicaoEnsinoEstagio, "", "FuncionarioFolha").RowCount <= 0 Then
 					resultadoGeral.Sucesso = False
 					resultadoGeral.AddMensagem("- Valor DePara não cadastrado para instituição de ensino do estágio no cadastro de pessoas " + dadosImport.InstituicaoEnsinoEstagio)
 				End If
 			End If
 
-			If ConsultaDeParaImportaFolha(dadosImport.CodigoFuncionario, "", "FuncionarioFolha").RowCount <= 0 Then
+			If dadosImport.CodigoFuncionario & "" = "" OrElse ConsultaDeParaImportaFolha(dadosImport.CodigoFuncionario, "", "FuncionarioFolha").RowCount <= 0 Then
 				resultadoGeral.Sucesso = False
 				resultadoGeral.AddMensagem("- Valor DePara não cadastrado para o funcionário " + dadosImport.CodigoFuncionario)
 			End If
@@ -1455,7 +1455,7 @@ Public Class GerImportacaoFolha
 			' the company maps to "12". If the company has no mapping, the origin is just
 			' "ObraFolha-", so the obra is reported missing as well.
 			repDePara = ConsultaDeParaImportaFolha(dadosImport.Obra, "", "ObraFolha-" & empresaDePara)
-			If repDePara.RowCount > 0 Then
+			If dadosImport.Obra & "" <> "" AndAlso repDePara.RowCount > 0 Then
 				obraDePara = repDePara.ValorPara_DPImpFol
 			Else
 				resultadoGeral.Sucesso = False
