@@ -496,7 +496,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlAuxRec.AppendLine("LEFT JOIN InadimpEtapaGeral")
             strsqlAuxRec.AppendLine("     ON InadimpEtapaGeral.AtInat_ieg = 0")
 
-            strsqlAuxRec.AppendLine("AND MaioresParcelas.DiasDeAtraso >= InadimpEtapaGeral.DiasAtraso_ieg")
+            strsqlAuxRec.AppendLine("WHERE MaioresParcelas.DiasDeAtraso >= InadimpEtapaGeral.DiasAtraso_ieg")
             strsqlAuxRec.AppendLine("GROUP BY Parcelas.Empresa_prc, Parcelas.Obra_Prc, Parcelas.NumVend_prc, Parcelas.DiasDeAtraso")
             strsqlAuxRec.AppendLine(") AS Consulta")
             strsqlAuxRec.AppendFormat("WHERE Consulta.Empresa_prc = {0}", empresa)
