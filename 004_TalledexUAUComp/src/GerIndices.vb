@@ -183,37 +183,37 @@ Public Class GerIndices
           Case 6
             Utilizacao = " em Pessoa Física"
           Case 7
-            Utilizacao = "Contas Pagas"
+            Utilizacao = " em Contas Pagas"
           Case 8
-            Utilizacao = "Contas a Receber"
+            Utilizacao = " em Contas a Receber"
           Case 9
-            Utilizacao = "Contas a Pagar/Emissão"
+            Utilizacao = " em Contas a Pagar/Emissão"
           Case 10
-            Utilizacao = "Contas Recebidas"
+            Utilizacao = " em Contas Recebidas"
           Case 11
-            Utilizacao = "Resumo Fiscal"
+            Utilizacao = " em Resumo Fiscal"
           Case 12
-            Utilizacao = "Vendas"
+            Utilizacao = " em Vendas"
           Case 13
-            Utilizacao = "Vendas Recebidas"
+            Utilizacao = " em Vendas Recebidas"
           Case 14
-            Utilizacao = "Reajustes de Contratos"
+            Utilizacao = " em Reajustes de Contratos"
           Case 15
-            Utilizacao = "Parcelas do Modelo de Venda"
+            Utilizacao = " em Parcelas do Modelo de Venda"
           Case 16
-            Utilizacao = "Plano Indexador do Modelo de Venda"
+            Utilizacao = " em Plano Indexador do Modelo de Venda"
           Case 17
-            Utilizacao = "Contrato de Venda"
+            Utilizacao = " em Contrato de Venda"
           Case 18
-            Utilizacao = "Histórico do Contrato de Venda"
+            Utilizacao = " em Histórico do Contrato de Venda"
           Case 19
-            Utilizacao = "Plano Indexador"
+            Utilizacao = " em Plano Indexador"
           Case 20
-            Utilizacao = "CInsOrca.moeda_cio"
+            Utilizacao = " na Composição de Insumo do Orçamento"
           Case 21
-            Utilizacao = "CompIns.moeda_cins"
+            Utilizacao = " na Composição de Insumo"
           Case 22
-            Utilizacao = "CompInsGe.moeda_cins"
+            Utilizacao = " na Composição de Insumo Geral"
         End Select
         MensagemREtorno = "Não foi possivel excluir o Indice " & cod_idx & "," & vbCrLf & "pois está sendo utilizado" & Utilizacao & "."
         Return True
@@ -423,11 +423,10 @@ Public Class GerIndices
                 If IsNumeric(item.VALOR) Then
                   Dim dataI As Date
 
-                  dataI = CDate(Format(CDate(item.DATA), "dd/MM/yyyy"))                                         ' Bug gerado por causa da configuracao brasileira do servico. O banco central essa mandando no formato mm-dd-yyyy, mas mesmo assim o servico está formatando para o formado brasileiro dd-mm-yyyy, gerando o erro
-                  ' Rebuilds the date from fixed character positions of its own text: characters
-                  ' 1-2 are the day, 4-5 the month and 7 onward the year. This holds only while
-                  ' the current culture writes dates as dd/MM/yyyy.
-                  dataI = New Date(CInt(Mid(CStr(dataI), 7)), CInt(Mid(CStr(dataI), 4, 2)), CInt(Mid(CStr(dataI), 1, 2)))
+                  dataI = Convert.ToDateTime(item.DATA, New Globalization.CultureInfo("pt-BR")).Date                                         ' Bug gerado por causa da configuracao brasileira do servico. O banco central essa mandando no formato mm-dd-yyyy, mas mesmo assim o servico está formatando para o formado brasileiro dd-mm-yyyy, gerando o erro
+                  ' Rebuilds the date from its year, month and day fields, so the current
+                  ' culture does not affect it.
+                  dataI = New Date(dataI.Year, dataI.Month, dataI.Day)
                   ' End date = start + one period - 1 day. A monthly value starting on the 1st
                   ' ends on the last day of that month, and a weekly one starting on the 1st ends
                   ' on the 7th. Any other code leaves dataFinal as the previous item set it.
