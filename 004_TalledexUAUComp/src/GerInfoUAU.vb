@@ -663,11 +663,6 @@ Public Class GerInfoUAU
                 InserirParametro(vetParametro, numAgendamentoInserido)
             End If
 
-            ' Only the steps above (schedule, query and parameters) run between
-            ' BeginTransaction and this commit. The e-mail, data-table, SMS and service-record
-            ' steps below run after it.
-            objTrans.CommitTransaction()
-
             'se existe dados de EMail, os grava
             ExcluirEmailPorAgendamento(numAgendamentoInserido)
 
@@ -712,8 +707,9 @@ Public Class GerInfoUAU
                     If ConsultarTabDadosEmailPorAgendamento(numAgendamentoInserido).RowCount > 0 AndAlso
                             Not IsNothing(vetTabDadosEmail) AndAlso vetTabDadosEmail.Length > 0 Then
                         ' Returning False here skips the SMS and service-record steps; the
-                        ' transaction was already committed above.
+                        ' transaction is rolled back first.
                         If Not ExcluirTabDadosEmail(numAgendamentoInserido) Then
+                            objTrans.RollbackTransaction()
                             Return False
                         End If
                     End If
@@ -742,6 +738,11 @@ Public Class GerInfoUAU
                 infoAtendimento.NumIAgd_Iatd = numAgendamentoInserido
                 InserirAtendimento(infoAtendimento)
             End If
+
+            ' All the steps above run between BeginTransaction and this commit.
+            objTrans.CommitTransaction()
+
+            Return True
 
         Catch ex As Exception
             objTrans.RollbackTransaction()
@@ -1643,6 +1644,9 @@ Public Class GerInfoUAU
 
                     Case enumTipoSubFrequencia.Horas
                         DataTemp = DataTemp.AddHours(Intervalo)
+
+                    Case enumTipoSubFrequencia.Segundos
+                        DataTemp = DataTemp.AddSeconds(Intervalo)
                 End Select
                 hrTemp = New clsHora(DataTemp)
             Loop
