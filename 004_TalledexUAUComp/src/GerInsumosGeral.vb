@@ -1032,11 +1032,7 @@ Public Class GerInsumosGeral
                                                     ON  Empresa_Item = EmpObr.Empresa
                                         WHERE  (
                                                    (
-                                                       (Data_Proc >= {dataInicioProc} AND Data_Proc <= {dataFimProc})
-                                                       OR (
-                                                              DataProc_Pag >= {dataInicioProc}
-                                                              AND DataProc_Pag <= {dataFimProc}
-                                                          )
+                                                       ({MontarFiltroDatasProc(dataInicioProc, dataFimProc)})
                                                    )
                                                )
                                                AND ITENS_PROC.CodInsProc_Item IN ({codInsumos})
@@ -1227,11 +1223,7 @@ Public Class GerInsumosGeral
     ON  Empresa_Item = EmpObr.Empresa 
  WHERE ( 
 ( 
-    (Data_Proc >= " & dataInicioProc & " AND Data_Proc <= " & dataFimProc & ") 
-    OR ( 
-          DataProc_Pag >= " & dataInicioProc & "
-          AND DataProc_Pag <= " & dataFimProc & "
-    ) 
+    (" & MontarFiltroDatasProc(dataInicioProc, dataFimProc) & ") 
  ) 
 )     
 AND ITENS_PROC.CodInsProc_Item IN (" & codInsumos & ")", "Itens_proc", Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin, True)
@@ -1251,6 +1243,12 @@ AND ITENS_PROC.CodInsProc_Item IN (" & codInsumos & ")", "Itens_proc", Talledex.
         Catch ex As Exception
             Throw
         End Try
+    End Function
+
+    Private Function MontarFiltroDatasProc(dataInicioProc As String, dataFimProc As String) As String
+        If String.IsNullOrEmpty(dataInicioProc) OrElse String.IsNullOrEmpty(dataFimProc) Then Return "1 = 1"
+        Return "(Data_Proc >= " & dataInicioProc & " AND Data_Proc <= " & dataFimProc & ")" &
+               " OR (DataProc_Pag >= " & dataInicioProc & " AND DataProc_Pag <= " & dataFimProc & ")"
     End Function
 
     Public Function ValidarListaDatasLeadTime(listaItemPedido As List(Of ItemPedidoValidacao), empresa As Short, obra As String) As List(Of ItemPedidoValidacao)
@@ -1923,6 +1921,7 @@ AND ITENS_PROC.CodInsProc_Item IN (" & codInsumos & ")", "Itens_proc", Talledex.
                 mWhere.Where.CodInsumo_vnt.Value = CodigoInsumo
                 .Query.AddWhereParemeter(mWhere.Where.CodInsumo_vnt)
                 mWhere.Where.Origem_vnt.Value = GerInsumosGeral.OrigemVinculoNormaTecnica.INSUMO
+                .Query.AddWhereParemeter(mWhere.Where.Origem_vnt)
 
                 .Query.AddOrderBy(VincControleNormas.ColumnNames.Num_vnt, WhereParameter.Dir.ASC)
                 .Query.Load("AND")
