@@ -50,6 +50,11 @@ Public Class GerIntegracaoHCM
         Catch ex As Exception
             ' The log is read after Finalize(ex), so anything Finalize records for the exception
             ' is included in the returned messages.
+            res.Sucesso = False
+            If IntegrationRuning Is Nothing Then
+                res.AddMensagem(ex.Message)
+                Return res
+            End If
             IntegrationRuning.Finalize(ex)
             res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
             Return res
@@ -85,6 +90,11 @@ Public Class GerIntegracaoHCM
             End If
             Return res
         Catch ex As Exception
+            res.Sucesso = False
+            If IntegrationRuning Is Nothing Then
+                res.AddMensagem(ex.Message)
+                Return res
+            End If
             IntegrationRuning.Finalize(ex)
             res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
             Return res
@@ -118,7 +128,7 @@ Public Class GerIntegracaoHCM
             End If
             Return res
         Catch ex As Exception
-            ' This is the only catch that sets Sucesso to False and reports the exception text and
+            ' This catch sets Sucesso to False and is the only one that reports the exception
             ' stack trace directly.
             res.Sucesso = False
             res.AddMensagem($"{If(res.QuantidadeMensagens <> 0, $"{DateTime.Now.ToString} , ", String.Empty)}{ex.Message}")
@@ -174,6 +184,11 @@ Public Class GerIntegracaoHCM
 
             Return res
         Catch ex As Exception
+            res.Sucesso = False
+            If IntegrationRuning Is Nothing Then
+                res.AddMensagem(ex.Message)
+                Return res
+            End If
             IntegrationRuning.Finalize(ex)
             res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
             Return res
