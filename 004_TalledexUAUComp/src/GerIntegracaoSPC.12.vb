@@ -208,12 +208,10 @@ Partial Public Class GerIntegracaoSPC
             If operadores.Count = 0 Then Return Nothing
 
             operadores = operadores _
-                .OrderByDescending(Function(o) o.CodEmpVinculada.Value) _
+                .OrderByDescending(Function(o) o.CodEmpVinculada.GetValueOrDefault()) _
                 .ToList()
 
             For Each oper In operadores
-                If oper.CodEmpVinculada Then Exit For
-
                 If OperadorEstaVinculadoAoEmpreendimento(oper, idEmpresa, obra) Then
                     Dim operador = String.Empty
                     Dim senha = String.Empty
@@ -375,8 +373,6 @@ Partial Public Class GerIntegracaoSPC
                 .ToList()
 
             For Each oper In operadores
-                If oper.CodEmpVinculada Then Exit For
-
                 If OperadorEstaVinculadoAoEmpreendimento(oper, idEmpresa, obra) Then
                     Dim solicitante = String.Empty
                     Dim codAcesso = String.Empty
