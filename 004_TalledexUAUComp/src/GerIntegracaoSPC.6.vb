@@ -213,7 +213,7 @@ Partial Public Class GerIntegracaoSPC
                                       IIf(String.Equals(acao, "I"), "Inclusão", "Exclusão"),
                                       usuario,
                                       "Rotina de envio SPC Brasil",
-                                      $"Erro no fluxo de envio. Objeto:{config.ToString}\n{insumoWS.ToString}. " +
+                                      $"Erro no fluxo de envio. Objeto:{config.ToString}{vbCrLf}{insumoWS.ToString}. " +
                                       $"Exceção: {ex.Message}."))
 
       Throw
@@ -229,8 +229,8 @@ Partial Public Class GerIntegracaoSPC
     Try
       Dim i As Integer = 0
 
-      For i = 0 To resultado.QuantidadeMensagens
-        resultadoAux.AddTexto(resultado.MensagemPosicao(0).Replace(Chr(0), "").Replace(vbCrLf, "").Replace(vbCr, "") + vbCrLf)
+      For i = 0 To resultado.QuantidadeMensagens - 1
+        resultadoAux.AddTexto(resultado.MensagemPosicao(i).Replace(Chr(0), "").Replace(vbCrLf, "").Replace(vbCr, "") + vbCrLf)
       Next i
       resultadoAux.Sucesso = resultado.Sucesso
       resultadoAux.Continua = resultado.Continua
