@@ -302,9 +302,9 @@ Optional blnMaxValor As Boolean = False) As String
             ' Under the LEFT join, a NULL status means no record was found. Status 1 means the
             ' latest status-1 record matched.
             If bytEnviadoPara = 0 Then .AppendLine("WHERE (SPCSerasa.Status_spc IS NULL OR SPCSerasa.Status_spc = 1)")
-            ' This continues the WHERE opened just above, which exists only when bytEnviadoPara is
-            ' 0.
-            If blnMaxValor Then .AppendLine(" AND subMaxValorCR.Valor_Prc IS NOT NULL")
+            ' This continues the WHERE opened just above when bytEnviadoPara is 0, and opens one
+            ' otherwise.
+            If blnMaxValor Then .AppendLine(If(bytEnviadoPara = 0, " AND", "WHERE") & " subMaxValorCR.Valor_Prc IS NOT NULL")
             .AppendLine("ORDER BY Empresa_reaj, Obra_reaj, NumVenda_reaj, Nome_pes, Tipo_reaj, NumParc_reaj, NumParcGer_reaj")
         End With
 
