@@ -25,6 +25,7 @@ Partial Public Class GerIntegracaoSPC
         Dim InadimplenciaService As IInadimplenciaService = FabricaServicos.CriarInstanciaObjeto(Of IInadimplenciaService)()
 
         resultadoExecucao.Sucesso = False
+        Dim transacaoConfirmada As Boolean = False
 
         Try
 
@@ -38,14 +39,17 @@ Partial Public Class GerIntegracaoSPC
 
             DalSpcSerasa.Alter(parcela)
 
-            resultadoExecucao.Sucesso = True
-            resultadoExecucao.AddMensagem(parcela.Empresa_spc & " - " & parcela.Obra_spc & " - " & parcela.NumVen_spc & " - " & parcela.TipoPar_spc & " - " & parcela.NumParc_spc & ": baixado")
-
             dalTransactionManager.CommitTransaction()
+            transacaoConfirmada = True
 
             InadimplenciaService.BaixarManualmenteControle(parcela.Empresa_spc, parcela.Obra_spc, parcela.NumVen_spc, parcela.NumParc_spc, parcela.NumParcGer_spc, parcela.TipoPar_spc, True)
+
+            resultadoExecucao.Sucesso = True
+            resultadoExecucao.AddMensagem(parcela.Empresa_spc & " - " & parcela.Obra_spc & " - " & parcela.NumVen_spc & " - " & parcela.TipoPar_spc & " - " & parcela.NumParc_spc & ": baixado")
         Catch ex As Exception
-            dalTransactionManager.RollbackTransaction()
+            If Not transacaoConfirmada Then
+                dalTransactionManager.RollbackTransaction()
+            End If
             resultadoExecucao.Sucesso = False
             resultadoExecucao.AddMensagem(parcela.Empresa_spc & " - " & parcela.Obra_spc & " - " & parcela.NumVen_spc & " - " & parcela.TipoPar_spc & " - " & parcela.NumParc_spc & ": " & ex.Message)
         End Try
