@@ -157,7 +157,7 @@ Partial Public Class GerIntegracaoSPC
         Try
             rsIntegracaoConfig.LoadByPrimaryKey(id)
 
-            If (rsIntegracaoConfig Is Nothing) Then
+            If (rsIntegracaoConfig Is Nothing) OrElse rsIntegracaoConfig.DefaultView.EOF Then
                 listaEmpresaConfig = ""
             Else
                 'buscando configurações antigas
@@ -200,9 +200,9 @@ Partial Public Class GerIntegracaoSPC
         Try
             rsIntegracaoConfig.LoadByPrimaryKey(id) 'carrega a configuração que contém os id's dos operadores 
 
-            If rsIntegracaoConfig IsNot Nothing Then
+            If rsIntegracaoConfig IsNot Nothing AndAlso Not rsIntegracaoConfig.DefaultView.EOF Then
                 dtoInadimplencia = Newtonsoft.Json.JsonConvert.DeserializeObject(Of DTOInadimplencia)(rsIntegracaoConfig.DefaultView.Fields("Valor_intc").Value)
-                For Each operador In dtoInadimplencia.Operadores
+                For Each operador In If(dtoInadimplencia.Operadores, Enumerable.Empty(Of Integer)())
                     rsOperadoresConfig.LoadByPrimaryKey(operador) 'carrega a configuração dos operadores
                     ' Operator ids with no stored record are skipped silently.
                     If Not rsOperadoresConfig.DefaultView.EOF Then
