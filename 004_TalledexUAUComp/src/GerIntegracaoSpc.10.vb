@@ -70,6 +70,8 @@ Partial Public Class GerIntegracaoSPC
                     ' The stored password is encrypted with AES before it goes into the connection
                     ' lookup.
                     dtoSpcBrasil.Senha = CriptografiaUau.AlgorithmAes.Encriptografar(operador.Senha)
+                Else
+                    dtoSpcBrasil.Senha = String.Empty
                 End If
 
                 'Obtem a configuração SPC
@@ -194,6 +196,8 @@ Partial Public Class GerIntegracaoSPC
                 dtoSpcBrasil.Operador = operador.Operador
                 If Not String.IsNullOrEmpty(operador.Senha) Then
                     dtoSpcBrasil.Senha = CriptografiaUau.AlgorithmAes.Encriptografar(operador.Senha)
+                Else
+                    dtoSpcBrasil.Senha = String.Empty
                 End If
 
                 'Obtem a configuração SPC
@@ -322,6 +326,7 @@ Partial Public Class GerIntegracaoSPC
                 mensagem = String.Format("{0} Configuração não encontrada!.", mensagem)
                 resultado.LimparMensagem()
                 resultado.AddMensagem(mensagem)
+                resultado.Sucesso = False
                 Return resultado
             End If
 
@@ -332,6 +337,7 @@ Partial Public Class GerIntegracaoSPC
                 mensagem = String.Format("{0} A empresa da parcela não possui configuração de integração vinculada!.", mensagem)
                 resultado.LimparMensagem()
                 resultado.AddMensagem(mensagem)
+                resultado.Sucesso = False
                 Return resultado
             End If
 
@@ -340,6 +346,7 @@ Partial Public Class GerIntegracaoSPC
                 mensagem = String.Format("{0} Divergência na configuração de integração.", mensagem)
                 resultado.LimparMensagem()
                 resultado.AddMensagem(mensagem)
+                resultado.Sucesso = False
                 Return resultado
             End If
 
@@ -394,7 +401,7 @@ Partial Public Class GerIntegracaoSPC
             transacao.RollbackTransaction()
             eventos.InserirEventos(eventos.MontarInfoEventos(String.Format("SPC {0}-{1}-{2}-{3}-{4}-{5}-{6}", oParcela.Empresa, oParcela.Obra, oParcela.NumVen, oParcela.numParc, oParcela.NumParcGer, oParcela.TipoPar, oParcela.CodPes),
                                                              "Integração SPC", "Inclusão", usuario, "Rotina de envio SPC Brasil",
-                                                             String.Format("Erro no fluxo de envio. Objeto:{0}\n{1}. Exceção: {2}.", dtoSpcBrasil.ToString(), insumo.ToString(), ex.Message)))
+                                                             String.Format("Erro no fluxo de envio. Objeto:{0}" & vbCrLf & "{1}. Exceção: {2}.", dtoSpcBrasil.ToString(), insumo.ToString(), ex.Message)))
             ' A bare Throw keeps the original stack trace for the caller.
             Throw
         End Try
