@@ -108,7 +108,7 @@ Public Class GerItemProcSI
 
         Try
             sql.AppendLine(String.Format("SELECT Empresa_PrVinc, Obra_PrVinc, NumProc_PrVinc, InsumoProc_PrVinc, Item_PrVinc, Prod_PrVinc, Contrato_PrVinc, Comp_PrVinc,
-                                    insumoPL_PrVinc, PlMes_PrVinc, NumProc_PrVinc
+                                    insumoPL_PrVinc, PlMes_PrVinc, NumProcVinc_PrVinc
                              FROM procVinc
                              WHERE Empresa_PrVinc = {0}
                              AND Obra_PrVinc = '{1}'
@@ -330,7 +330,11 @@ Public Class GerItemProcSI
                 vlrAprovado = TotalizarAcompInsumoVerba(dtoItemProcSi)
 
                 vlrUnitArredondAprovado = precoAprovado / vlrAprovado
-                vlrDoItemEmEstoque = qtdeItemEmEstoque * vlrInsumoProc
+                vlrDoItemEmEstoque = vlrInsumoProc
+
+                If qtdeItemEmEstoque = 0 Then
+                    Return 0
+                End If
 
                 acompVerba = ((qtdeAprovInsumoPl * precoAprovado) / qtdeItemEmEstoque) * vlrDoItemEmEstoque
 
@@ -482,7 +486,10 @@ Public Class GerItemProcSI
                 End If
 
                 With itemProcSi
-                    totalItemProcSi += .GetColumn("Total")
+                    Do While Not .DefaultView.EOF
+                        totalItemProcSi += .GetColumn("Total")
+                        .MoveNext()
+                    Loop
                 End With
             End With
 
