@@ -460,7 +460,7 @@ Public Class GerItensCotacao
                                      AND Cotacao_temp   = NumCot_item
                                      AND Insumo_temp    = CodIns_item ")
 
-            sqlComplemento.Append(" WHERE Empresa_item = " & intEmpresa)
+            sqlComplemento.Append(" WHERE Empresa_item = " & ListaDeInteiros(intEmpresa))
             sqlComplemento.Append("  And NumCot_item = " & intNumCot)
 
             If intCondPagto <> -1 Then
@@ -532,7 +532,7 @@ Public Class GerItensCotacao
             " ItensCotacao.Unid_item As Unid, ItensCotacao.CodForn_item As CodForn, " &
             " ItensCotacao.CondPag_item As CondPag, SUM(QtdeSolicit_item) As Qtde_Sol, SUM(QtdeCot_item) As Qtde," &
             " MAX(ItensCotacao.Preco_item) As Preco, " &
-            " CasaDecQtde_Cot As CasaDecQtde, CasaDecPreco_Cot As CasaDecPreco, SUM(coalesce(DifICMS, 0)) As DifICMS " & If(configGeraisOrdenaCot.Valor_cfg = 2.0, ", ItensCotacao.ItemCot_item,", ",")
+            " CasaDecQtde_Cot As CasaDecQtde, CasaDecPreco_Cot As CasaDecPreco, SUM(coalesce(DifICMS, 0)) As DifICMS " & If(Not configGeraisOrdenaCot.DefaultView.EOF AndAlso configGeraisOrdenaCot.Valor_cfg = 2.0, ", ItensCotacao.ItemCot_item,", ",")
 
             If Not configGeraisData.DefaultView.EOF Then
                 Select Case configGeraisData.Valor_cfg
@@ -583,7 +583,7 @@ Public Class GerItensCotacao
                 strSql &= " And ItensCotacao.CodIns_item = '" & Replace(strCodIns, "'", "''") & "'"
             End If
 
-            strSql &= " GROUP BY ItensCotacao.CodIns_item, InsumosGeral.Descr_ins, ItensCotacao.Unid_item,           ItensCotacao.CodForn_item, ItensCotacao.CondPag_item, ItensCotacao.NForn_item,           CasaDecQtde_Cot, CasaDecPreco_Cot " & If(configGeraisOrdenaCot.Valor_cfg = 2.0, ", ItensCotacao.ItemCot_item ", "")
+            strSql &= " GROUP BY ItensCotacao.CodIns_item, InsumosGeral.Descr_ins, ItensCotacao.Unid_item,           ItensCotacao.CodForn_item, ItensCotacao.CondPag_item, ItensCotacao.NForn_item,           CasaDecQtde_Cot, CasaDecPreco_Cot " & If(Not configGeraisOrdenaCot.DefaultView.EOF AndAlso configGeraisOrdenaCot.Valor_cfg = 2.0, ", ItensCotacao.ItemCot_item ", "")
 
             If Not configGeraisOrdenaCot.DefaultView.EOF Then
 
