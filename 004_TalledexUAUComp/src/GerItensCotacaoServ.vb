@@ -123,7 +123,7 @@ Public Class GerItensCotacaoServ
 
                 Case 0
                     StrSql = " UPDATE ItensCotacaoServ " & _
-                    " SET " & StrClausulaEsp & StrClausulaTipo
+                    " SET " & StrClausulaEsp.TrimStart(","c) & StrClausulaTipo
                 Case 1
                     StrSql = " DELETE FROM  ItensCotacaoServ " & StrClausulaTipo
 
@@ -209,10 +209,10 @@ Public Class GerItensCotacaoServ
             res.Sucesso = False
             ' An Obra made only of spaces counts as no obra.
             If Trim(Obra) <> "" Then
-                ' Only a value with no parenthesis at all is wrapped. A01 becomes ('A01'), which
-                ' MontarListaObras unwraps and quotes again as ('A01').
+                ' Only a value with no parenthesis at all is wrapped. A01 becomes (A01), which
+                ' MontarListaObras quotes as ('A01').
                 If InStr(Obra, "(") = 0 And InStr(Obra, ")") = 0 Then
-                    Obra = "('" & Obra & "')"
+                    Obra = "(" & Obra & ")"
                 End If
                 res = AtualizaEstagioItensCotServTemp(infoItens, Obra)
 
@@ -1031,6 +1031,7 @@ Public Class GerItensCotacaoServ
                itemCotacaoAgrupado.QtdeCot_ItemServ < itemCotacaoAgrupado.QtdeSolicit_ItemServ Then
 
                 'Verifica as listas das de itens de dos itens de cotação
+                If listaDeInfoItensCotacoes Is Nothing Then listaDeInfoItensCotacoes = New List(Of Repositorio.ItensCotacaoServInfo)
                 If Not listaDeInfoItensCotacoes Is Nothing Then
 
                     ' An empty list with a reduced quantity stops here, before any row is changed,
