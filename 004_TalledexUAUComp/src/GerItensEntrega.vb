@@ -111,19 +111,21 @@ Imports System.Text
         Dim resultado As Boolean
         Dim comando As New System.Text.StringBuilder
         Try
-            ' The values are written into the SQL text unquoted.
+            ' The numeric values are written into the SQL text unquoted.
             comando.AppendLine(String.Format(" DELETE FROM itensEntrega WHERE Empresa_ItensEnt = {0} ", empresa))
             comando.AppendLine(String.Format(" AND NumCot_ItensEnt = {0} ", numCotacao))
             comando.AppendLine(String.Format(" AND CondPag_ItensEnt = {0} ", condPagto))
             comando.AppendLine(String.Format(" AND CodForn_ItensEnt = {0} ", fornecedor))
             comando.AppendLine(String.Format(" AND NumEnt_ItensEnt = {0} ", numEntrega))
             If Not New GerCotacao().ValidarCotacaoServicoPorEmpresaCotacao(empresa, numCotacao) Then
-                comando.AppendLine(String.Format(" AND CodIns_ItensEnt =  {0} ", codInsumo))
+                comando.AppendLine(String.Format(" AND CodIns_ItensEnt =  '{0}' ", Replace(codInsumo, "'", "''")))
             Else
-                comando.AppendLine(String.Format(" And CodServ_ItensEnt = {0} ", codInsumo))
+                comando.AppendLine(String.Format(" And CodServ_ItensEnt = '{0}' ", Replace(codInsumo, "'", "''")))
             End If
 
-            ' The result is set to True as soon as the text has been built.
+            itensCotacao.ExecuteSql(comando.ToString())
+
+            ' The result is set to True once the command has run.
             resultado = True
 
         Catch ex As Exception
@@ -235,6 +237,7 @@ Imports System.Text
             End If
 
             If intNumCot <> -1 Then
+                objItensEntrega.Where.NumCot_ItensEnt.Operator = SinalNumCot
                 objItensEntrega.Where.NumCot_ItensEnt.Value = intNumCot
             End If
 
@@ -372,6 +375,7 @@ Imports System.Text
             End If
 
             If intNumCot <> -1 Then
+                objItensEntrega.Where.NumCot_ItensEnt.Operator = SinalNumCot
                 objItensEntrega.Where.NumCot_ItensEnt.Value = intNumCot
             End If
 
