@@ -26,6 +26,10 @@ Partial Public Class GerItensPedidos
                 .Query.AddResultColumn("Descr_obr")
                 .Query.AddResultExpression("Count(*)", "QuantidadeTotal")
                 .Query.AddResultExpression("Sum(ROUND((QtdeCot_temp * PrecoOrc_temp), 2))", "Total")
+                .Query.AddGroupBy("Codigo_emp")
+                .Query.AddGroupBy("Desc_emp")
+                .Query.AddGroupBy("Cod_obr")
+                .Query.AddGroupBy("Descr_obr")
 
                 ' A non-empty key list restricts items to those approval keys. Otherwise items are
                 ' limited to the company/site pairs in empresaObra. Single quotes are doubled
@@ -52,6 +56,11 @@ Partial Public Class GerItensPedidos
                 .Joins.Add("Obras", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("Obras").Obra_temp.JoinColumn = "Cod_obr"
                 .Joins("Obras").Empresa_temp.JoinColumn = "Empresa_obr"
+
+                .Joins.Add("Pedidos", JoinParameter.enumJoinType.InnerJoin)
+                .Joins("Pedidos").Empresa_temp.JoinColumn = "Empresa_ped"
+                .Joins("Pedidos").Obra_temp.JoinColumn = "Obra_ped"
+                .Joins("Pedidos").NumPedido_temp.JoinColumn = "Cod_ped"
 
                 wItem = cpedidos.Where.TearOff.Tipo_ped
                 wItem.UseParameter = False
@@ -82,6 +91,10 @@ Partial Public Class GerItensPedidos
                 .Query.AddResultColumn("Descr_obr")
                 .Query.AddResultExpression("Count(*)", "QuantidadeTotal")
                 .Query.AddResultExpression("Sum(ROUND((QtdeCot_ServTemp * PrecoOrc_ServTemp), 2))", "Total")
+                .Query.AddGroupBy("Codigo_emp")
+                .Query.AddGroupBy("Desc_emp")
+                .Query.AddGroupBy("Cod_obr")
+                .Query.AddGroupBy("Descr_obr")
 
                 If listaPedidosPendentesServ <> "" Then
                     .Joins.Add("SELECT Empresa, obra,Pedido,ItemPedido   " &
@@ -104,7 +117,7 @@ Partial Public Class GerItensPedidos
                 .Joins("Obras").Obra_ServTemp.JoinColumn = "Cod_obr"
                 .Joins("Obras").Empresa_ServTemp.JoinColumn = "Empresa_obr"
 
-                .Where.Cotacao_ServTemp.Operator = WhereParameter.Operand.NotEqual
+                .Where.Cotacao_ServTemp.Operator = WhereParameter.Operand.IsNotNull
                 .Where.Cotacao_ServTemp.UseParameter = False
 
                 .Where.Excluido_Servtemp.Value = 0
@@ -125,7 +138,9 @@ Partial Public Class GerItensPedidos
             sql.AppendLine(" UNION ALL ")
             sql.AppendLine(itensPedidosServ.Query.GenerateSQL("AND"))
 
-            sql.AppendLine("Select * From (" & sql.ToString & ") pedidos Group By Codigo_emp, Desc_emp,  Cod_obr, Descr_obr")
+            Dim uniao As String = sql.ToString
+            sql.Clear()
+            sql.AppendLine("Select Codigo_emp, Desc_emp, Cod_obr, Descr_obr, Sum(QuantidadeTotal) As QuantidadeTotal, Sum(Total) As Total From (" & uniao & ") pedidos Group By Codigo_emp, Desc_emp,  Cod_obr, Descr_obr")
 
             itensPedidos.loadDefaultView(sql.ToString)
 
@@ -342,7 +357,7 @@ Partial Public Class GerItensPedidos
                 .Joins("Obras").Obra_ServTemp.JoinColumn = "Cod_obr"
                 .Joins("Obras").Empresa_ServTemp.JoinColumn = "Empresa_obr"
 
-                .Where.Cotacao_ServTemp.Operator = WhereParameter.Operand.NotEqual
+                .Where.Cotacao_ServTemp.Operator = WhereParameter.Operand.IsNotNull
                 .Where.Cotacao_ServTemp.UseParameter = False
 
                 .Where.Excluido_Servtemp.Value = 0
