@@ -326,6 +326,7 @@ Partial Public Class GerItensPedidos
                         WHERE it.Confirmado_temp = 0 
                         AND it.Excluido_temp = 0
                         AND ap.NumPedido_ApPedM IS NULL
+                        AND p.Tipo_ped <> 8
                         AND DATEADD(Day, {0}, DtPedido_ped) < '{1}'", diasExpiracao, Date.Today.ToString("MM/dd/yyyy")))
 
             objItemCot.loadDefaultView(sqlString.ToString())
