@@ -175,9 +175,12 @@ Partial Public Class GerItensPedidos
                 gerItemPedServ = ConsultarItensPedidoDeServicoPorObra(empresa & "|" & obra, "", reqCompra.NumPedFrete_ReqComp, "", "", "", "", "", False)
 
                 'Exclui os itens de pedidos ativos e deleta as aprovações relacionadas
+                itemExcluido = Not gerItemPedServ.DefaultView.EOF
                 While Not gerItemPedServ.DefaultView.EOF
                     'Caso não existir itens não excluídos, o pedido é desconfirmado.
-                    itemExcluido = True
+                    If gerItemPedServ.Cotacao_ServTemp <> 0 And gerItemPedServ.Excluido_Servtemp = 0 Then
+                        itemExcluido = False
+                    End If
 
                     'Caso o item estiver ativo, ele é excluído
                     If gerItemPedServ.Cotacao_ServTemp = 0 And gerItemPedServ.Excluido_Servtemp = 0 Then
@@ -218,7 +221,7 @@ Partial Public Class GerItensPedidos
                 End While
 
                 'Caso os itens de pedido da requisição de compra de frete forem cancelados, a requisição de compra de frete é desconfirmada e o vínculo é retirado.
-                'Caso o pedido tiver origem do sistema e algum item não for excluído, o pedido é desconfirmado.
+                'Caso o pedido tiver origem do sistema e todos os itens forem excluídos, o pedido é desconfirmado.
                 If reqCompra.Origem_ReqComp = Enumeradores.TipoOrigemPedido.Sistema And itemExcluido Then
 
                     gerItemPedServ.DefaultView.MoveFirst()
