@@ -185,7 +185,7 @@ Partial Public Class GerItensPedidos
             'FIM - V3000-5639
 
 
-            If Trim(usuariosAprovacao) = "" Or
+            If Trim(usuariosAprovacao) = "" And
                 Trim(periodoAprovacao) = "" And
                 Trim(listaPedidosPendentes) = "" Then
                 'V3000-9068
@@ -381,7 +381,7 @@ Partial Public Class GerItensPedidos
             'FIM - V3000-5639
 
 
-            If Trim(usuariosAprovacao) = "" Or
+            If Trim(usuariosAprovacao) = "" And
                 Trim(periodoAprovacao) = "" And
                 Trim(listaPedidosPendentes) = "" Then
                 'V3000-9068
@@ -446,6 +446,10 @@ Partial Public Class GerItensPedidos
 
             If blnExtrapolados = True Then
                 sql.AppendLine(" AND PercExtrapolado_temp <> 0")
+            End If
+
+            If Trim(usuariosAprovacao) <> "" Or periodoAprovacao <> "" Then
+                sql.AppendLine("AND AprovacaopedMat.Empresa_ApPedM IS NOT NULL")
             End If
 
             sql.AppendLine(" GROUP BY
