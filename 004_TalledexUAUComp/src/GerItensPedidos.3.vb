@@ -344,6 +344,10 @@ Partial Public Class GerItensPedidos
                                     AND ItensCotServ_temp.Estagio_ServTemp <> 7
                                     AND ItensCotServ_temp.Cotada_ServTemp <> 2
                                     AND Tipo_ped IN ({0}) ", tipoPedido))
+            If Trim(usuariosAprovacao) <> "" Or periodoAprovacao <> "" Then
+                'Somente mostra os pedidos que existam registros na tabela AprovacaoPedServ, ou seja, somente pedidos que eu gerei.
+                sql.AppendLine("AND AprovacaoPedServ.Empresa_ApPedS IS NOT NULL")
+            End If
 
             sql.AppendLine(" GROUP BY
                                         ItensCotServ_temp.Empresa_ServTemp,
