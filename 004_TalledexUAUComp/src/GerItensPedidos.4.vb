@@ -63,7 +63,7 @@ Partial Public Class GerItensPedidos
 
                 End If
 
-                If Trim(usuariosAprovacao) = "" Or Trim(periodoAprovacao) = "" And Trim(listaPedidosPendentes) = "" Then
+                If Trim(usuariosAprovacao) = "" And Trim(periodoAprovacao) = "" And Trim(listaPedidosPendentes) = "" Then
                     .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(empresaObra, "'", "''") & "',',')",
                                "EmpObras",
                                JoinParameter.enumJoinType.InnerJoin, True)
