@@ -99,7 +99,8 @@ Partial Public Class GerItensPedidos
                 End If
 
                 'Aplicação de filtros
-                .Where.Cotacao_ServTemp.Operator = DAL.WhereParameter.Operand.In
+                .Where.Cotacao_ServTemp.Operator = DAL.WhereParameter.Operand.IsNullOrEqual
+                .Where.Cotacao_ServTemp.Value = 0
                 .Where.Excluido_Servtemp.Value = 0
                 .Where.Estagio_ServTemp.Operator = DAL.WhereParameter.Operand.Less_Than_Or_Equal
                 .Where.Estagio_ServTemp.Value = 7
