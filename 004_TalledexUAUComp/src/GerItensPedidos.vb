@@ -280,7 +280,7 @@ Partial Public Class GerItensPedidos
                            		ON [Obras].Empresa_obr = [Pedidos].Empresa_ped 
                            		AND [Obras].cod_obr = [Pedidos].Obra_ped
                             LEFT JOIN Cidades on obras.NumCid_obr = cidades.Num_cid
-                            LEFT JOIN (SELECT icfo.CodIns_icfo, EmpresaOrc_abc, ObraOrc_abc FROM ItensControleFisicoOrcamento icfo 
+                            LEFT JOIN (SELECT DISTINCT icfo.CodIns_icfo, EmpresaOrc_abc, ObraOrc_abc FROM ItensControleFisicoOrcamento icfo 
 				                         INNER JOIN ControleFisicoOrcamento cfo ON cfo.Num_cfo = icfo.NumCfo_icfo
 				                         INNER JOIN CurvaABC ON Num_abc = NumAbc_cfo) EmLFF ON EmLFF.CodIns_icfo = ItensCot_temp.Insumo_temp
                                                                                            AND EmLFF.EmpresaOrc_abc = [Pedidos].Empresa_ped
