@@ -515,9 +515,9 @@ End Function
                 End If
             End If
 
-            If Not Info.IsColumnNull("Anexo_ServTemp") Then
-                If CDbl(Info.ItemOrca_ServTemp) = 0 Then
-                    Info.SetColumnNull("Anexo_ServTemp")
+            If Not Info.IsColumnNull("ItemOrca_ServTemp") Then
+                If IsNumeric(Info.ItemOrca_ServTemp) AndAlso CDbl(Info.ItemOrca_ServTemp) = 0 Then
+                    Info.SetColumnNull("ItemOrca_ServTemp")
                 End If
             End If
 
