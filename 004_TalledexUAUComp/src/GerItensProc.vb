@@ -68,7 +68,7 @@ Public Class GerItensProc
                         Str(infoItensProc.QtdeProc_Item),
                         Str(infoItensProc.ValUnitProc_Item),
                         Replace(infoItensProc.CapInsProc_Item, "'", "''"),
-                        If(infoItensProc.IsColumnNull("CategMovFin_Item"), "NULL", "'" & infoItensProc.CategMovFin_Item & "'"),
+                        If(infoItensProc.IsColumnNull("CategMovFin_Item"), "NULL", "'" & Replace(infoItensProc.CategMovFin_Item, "'", "''") & "'"),
                         Replace(infoItensProc.UnidProc_Item, "'", "''"),
                         Str(infoItensProc.ValDiferenca_Item),
                         If(infoItensProc.IsColumnNull("ItemContProc_Item"), "NULL", CObj(infoItensProc.ItemContProc_Item)))
