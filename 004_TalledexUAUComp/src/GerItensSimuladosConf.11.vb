@@ -35,7 +35,7 @@ Partial Public Class GerItensSimuladosConf
                 .AppendFormat("{0} = {1} ", "Qtde_Est", Repositorio.FEstoque.Parameters.Qtde_Est.Name)
                 ' The key columns Empresa_est, Obra_Est, NumProc_Est and Ins_Est are joined with
                 ' And, so a row changes only when all of them match.
-                .AppendFormat("WHERE {0} = {1} And {2} = {3} And {4} = {5} And {6} = {7}", _
+                .AppendFormat("WHERE {0} = {1} And {2} = {3} And {4} = {5} And {6} = {7} And {8} = {9}", _
                               "Empresa_est", Repositorio.FEstoque.Parameters.Empresa_est.Name, _
                               "Obra_Est", Repositorio.FEstoque.Parameters.Obra_Est.Name, _
                               "NumProc_Est", Repositorio.FEstoque.Parameters.NumProc_Est.Name, _
@@ -98,6 +98,7 @@ Partial Public Class GerItensSimuladosConf
 
 
         Catch ex As Exception
+            Throw
 
         End Try
     End Sub
