@@ -365,7 +365,7 @@ Partial Public Class GerItensSimuladosConf
                         ' then gets the full summed quantity rather than a share. A sum of zero
                         ' falls back to the item quantity minus its proportional share of the
                         ' quoted total.
-                        If _ListQtdeItemPedidoReaprov.Count > 0 Then
+                        If Not IsNothing(_ListQtdeItemPedidoReaprov) AndAlso _ListQtdeItemPedidoReaprov.Count > 0 Then
                             Dim ListQtdeItemPed = _ListQtdeItemPedidoReaprov.Where(Function(x) x.Insumo_temp = rsItensSimuladosConf.CodIns_Simc)
                             Dim ListQtdeItemPedidoReaprovfiltrado = ListQtdeItemPed.Select(Function(list) list).ToList()
                             QtdeItemPedidoReaprov = ListQtdeItemPedidoReaprovfiltrado.Sum(Function(x) x.QtdeCot_temp)
