@@ -136,11 +136,10 @@ Partial Public Class GerItensSimuladosConf
                             ' Então faço uma inclusao de controle paralelo na lista de itens não cotados
                             ' Fazendo com que o grid apresente o pedido citado acima 3 itens de pedidos relacionados
                             ' a esse pedido do ItemPedido "Pai" principal
-                            If dto.listPedidos.Where(Function(a) True).ToList.Count = 0 Then
-                                ' dto.listPedidos is filled only after each service row's order
-                                ' items are done, so this test is true for every positive item of
-                                ' the first service row that yields any. Orders are added only
-                                ' from that row, never from later ones. The order info returned
+                            If Not dto.listPedidos.Any(Function(a) a.Cod_Ped = rep_pedidos.Cod_Ped) AndAlso Not reps_pedidos.Any(Function(a) a.Cod_Ped = rep_pedidos.Cod_Ped) Then
+                                ' An order is added once, the first time one of its items yields
+                                ' a positive remainder, whether it is already in dto.listPedidos
+                                ' or in this row's list. The order info returned
                                 ' also gets its date replaced by the current time.
                                 rep_pedidos.DtPedido_ped = DateTime.Now
                                 reps_pedidos.Add(rep_pedidos)
@@ -233,6 +232,7 @@ Partial Public Class GerItensSimuladosConf
 
         Dim repItensPedidos As New GerItensPedidos
         Dim repItensCot_temp As New Repositorio.ItensCot_temp
+        Dim qtdeAnterior As Double = 0
         Dim repItensCot_tempInfo As Repositorio.ItensCot_tempInfo
         Dim repItemPedSI As New Repositorio.ItemPedSI
         Dim repItemPedSIInfo As Repositorio.ItemPedSIInfo
@@ -265,6 +265,7 @@ Partial Public Class GerItensSimuladosConf
 
                     repItensCot_tempInfo = New ItensCot_tempInfo
                     repItensCot_tempInfo = repItensCot_temp.GetInfoData()
+                    qtdeAnterior = repItensCot_tempInfo.QtdeCot_temp
                     ' The reused quantity is rounded to the order's decimals before subtraction.
                     ' Example: stored 500, reused 120.456 with "N2" gives 120.46, leaving 379.54.
                     repItensCot_tempInfo.QtdeCot_temp = repItensCot_tempInfo.QtdeCot_temp - CDbl(rep.QtdeCot_temp.ToString(mascara))
@@ -273,7 +274,7 @@ Partial Public Class GerItensSimuladosConf
                     ' Inserindo a Carta - Inicio
                     comentarioHistorico = "Alteração da Quantidade " & vbNewLine &
                                        "Local da alteração  : Reaproveitamento da Compra " & vbNewLine &
-                                       "Quantidade Anterior : " & repItensCot_temp.Qtde_temp.ToString(mascara) & vbNewLine &
+                                       "Quantidade Anterior : " & qtdeAnterior.ToString(mascara) & vbNewLine &
                                        "Nova Quantidade     : " & repItensCot_tempInfo.QtdeCot_temp.ToString(mascara) & vbNewLine
 
 
@@ -324,6 +325,7 @@ Partial Public Class GerItensSimuladosConf
 
         Dim repItensPedidos As New GerItensPedidos
         Dim repItensCot_temp As New Repositorio.ItensCotServ_temp
+        Dim qtdeAnterior As Double = 0
         Dim repItensCot_tempInfo As Repositorio.ItensCotServ_tempInfo
         Dim repItemPedSI As New Repositorio.ItemPedSI
         Dim repItemPedSIInfo As Repositorio.ItemPedSIInfo
@@ -355,6 +357,7 @@ Partial Public Class GerItensSimuladosConf
 
                     repItensCot_tempInfo = New ItensCotServ_tempInfo
                     repItensCot_tempInfo = repItensCot_temp.GetInfoData()
+                    qtdeAnterior = repItensCot_tempInfo.QtdeCot_ServTemp
                     ' Same rounding as the materials overload. The reused quantity is rounded to
                     ' the order's decimals and then subtracted from the stored quoted quantity.
                     repItensCot_tempInfo.QtdeCot_ServTemp = repItensCot_tempInfo.QtdeCot_ServTemp - CDbl(rep.QtdeCot_ServTemp.ToString(mascara))
@@ -363,7 +366,7 @@ Partial Public Class GerItensSimuladosConf
                     ' Inserindo a Carta - Inicio
                     comentarioHistorico = "Alteração da Quantidade " & vbNewLine &
                                        "Local da alteração  : Reaproveitamento da Compra " & vbNewLine &
-                                       "Quantidade Anterior : " & repItensCot_temp.Qtde_ServTemp.ToString(mascara) & vbNewLine &
+                                       "Quantidade Anterior : " & qtdeAnterior.ToString(mascara) & vbNewLine &
                                        "Nova Quantidade     : " & repItensCot_tempInfo.QtdeCot_ServTemp.ToString(mascara) & vbNewLine
 
 
