@@ -24,6 +24,7 @@ Partial Public Class GerItensSimuladosConf
         Dim gerCotacoes As New GerCotacao
         Dim qtdeDescartada As Double = 0
         Dim qtdeFormatada As Double = 0
+        Dim pedidosAdicionados As New HashSet(Of String)
 
         Try
 
@@ -46,7 +47,7 @@ Partial Public Class GerItensSimuladosConf
 
                     pedidoInfo = gerCotacoes.ConsultarPedidoPorChave(CShort(recCompra.GetColumn("Empresa")), CStr(recCompra.GetColumn("Obra")), CInt(recCompra.GetColumn("Pedido"))).GetInfoData()
 
-                    If compraDeServicoDescartada.listPedidos.Where(Function(item) item Is Nothing).Count = 0 Then
+                    If pedidosAdicionados.Add(CStr(recCompra.GetColumn("Empresa")) & "|" & CStr(recCompra.GetColumn("Obra")) & "|" & CStr(recCompra.GetColumn("Pedido"))) Then
                         lsPedidos.Add(pedidoInfo)
                     End If
 
