@@ -344,8 +344,8 @@ Partial Public Class GerItensSimuladosConf
                 .Query.Load()
 
             End With
-            ' Returns 0 when the query yields no row.
-            If itsmConf.RowCount > 0 Then
+            ' Returns 0 when the query yields no row or a null total.
+            If itsmConf.RowCount > 0 AndAlso Not IsDBNull(itsmConf.GetColumn(itensCot.ColumnNames.QtdeCot_temp)) Then
                 Return CDbl(itsmConf.GetColumn(itensCot.ColumnNames.QtdeCot_temp))
             Else
                 Return 0
