@@ -54,7 +54,7 @@ Partial Public Class GerItensSimuladosConf
 
             End With
 
-            If IntenSimulados.RowCount > 0 Then
+            If IntenSimulados.RowCount > 0 AndAlso Not IsDBNull(IntenSimulados.GetColumn("QtdeCot_ServTemp")) Then
                 ' The alias given in AddResultColumn is the name read back here. Renaming one
                 ' requires renaming the other.
                 Return CDbl(IntenSimulados.GetColumn("QtdeCot_ServTemp"))
