@@ -76,7 +76,7 @@ Partial Public Class GerItensSimuladosConf
                                         Cotacao, Processo))
 
             If InsumoProcDescart <> "" Then
-                sql.AppendLine(String.Format("AND CodInsumo_Ioc IN ({0})",
+                sql.AppendLine(String.Format("AND CodInsumo_Ioc NOT IN ({0})",
                                              InsumoProcDescart))
             End If
             sql.AppendLine("GROUP BY [Empresa_Ioc], 
@@ -234,6 +234,7 @@ Partial Public Class GerItensSimuladosConf
                 .Query.AddResultColumn(ItensSimuladosConf.ColumnNames.Obra_Simc)
                 .Joins.Add("Pedidos", JoinParameter.enumJoinType.InnerJoin)
                 .Joins.Item("Pedidos").Empresa_Simc.JoinColumn = _Pedidos.ColumnNames.Empresa_ped
+                .Joins.Item("Pedidos").Obra_Simc.JoinColumn = _Pedidos.ColumnNames.Obra_ped
 
                 .Where.Empresa_Simc.Value = Empresa
                 .Where.Cotacao_simc.Value = Cotacao
@@ -264,6 +265,7 @@ Partial Public Class GerItensSimuladosConf
                 .Query.AddResultColumn(ItensSimuladosConfServ.ColumnNames.Obra_SimcServ)
                 .Joins.Add("Pedidos", JoinParameter.enumJoinType.InnerJoin)
                 .Joins.Item("Pedidos").Empresa_SimcServ.JoinColumn = _Pedidos.ColumnNames.Empresa_ped
+                .Joins.Item("Pedidos").Obra_SimcServ.JoinColumn = _Pedidos.ColumnNames.Obra_ped
 
                 .Where.Empresa_SimcServ.Value = Empresa
                 .Where.Cotacao_SimcServ.Value = Cotacao
