@@ -30,6 +30,7 @@ Partial Public Class GerItensSimuladosConf
 
                 .Joins.Add("ItensCotServ_temp", JoinParameter.enumJoinType.Inner)
                 .Joins("ItensCotServ_temp").Empresa_iroc.JoinColumn = ItensCotServ_temp.ColumnNames.Empresa_ServTemp
+                .Joins("ItensCotServ_temp").Obra_iroc.JoinColumn = ItensCotServ_temp.ColumnNames.Obra_ServTemp
                 .Joins("ItensCotServ_temp").NumPedido_iroc.JoinColumn = ItensCotServ_temp.ColumnNames.NumPedido_ServTemp
                 ' The input code of the reuse row is matched against the service code of the
                 ' temporary quote row.
@@ -77,6 +78,14 @@ Partial Public Class GerItensSimuladosConf
             ' The site code goes into the SQL text as a literal, so apostrophes are doubled before
             ' formatting.
             Dim obraSegura As String = Replace(Obra, "'", "''")
+            Dim filtroInsumos As String = ""
+            If CodInsumos.Trim <> "" Then
+                ' CodInsumos is expected as codes already joined by "','", as in A','B. Each code
+                ' is split out, has its apostrophes doubled and is rejoined, so a quote inside a
+                ' code cannot close the literal.
+                Dim codInsumosLista As String = String.Join("','", Array.ConvertAll(CodInsumos.Split(New String() {"','"}, StringSplitOptions.None), Function(c) Replace(c, "'", "''")))
+                filtroInsumos = String.Format(" AND Itens_Proc.CodInsProc_Item IN ('{0}')", codInsumosLista)
+            End If
             ' Input items and service items are read by two SELECTs joined with UNION ALL. The
             ' same four values fill {0}-{3} and {4}-{7}. UNION ALL keeps duplicates, so a month
             ' appears once for every matching request line.
@@ -96,7 +105,7 @@ Partial Public Class GerItensSimuladosConf
                     WHERE  Itens_Proc.Empresa_item = {0}
                     AND Itens_Proc.ObraProc_Item = '{1}'
                     AND Itens_Proc.NumProc_Item = {2}
-                    AND Itens_Proc.NumCotProc_Item = {3}
+                    AND Itens_Proc.NumCotProc_Item = {3}{8}
                     UNION ALL
                     SELECT Empresa_ServTemp, Obra_ServTemp, PlMes_pedsi
                     FROM ItensCotServ_temp
@@ -114,15 +123,7 @@ Partial Public Class GerItensSimuladosConf
                     WHERE  Itens_Proc.Empresa_item = {4}
                     AND Itens_Proc.ObraProc_Item = '{5}'
                     AND Itens_Proc.NumProc_Item = {6}
-                    AND Itens_Proc.NumCotProc_Item = {7}", Empresa, obraSegura, Processo, Cotacao, Empresa, obraSegura, Processo, Cotacao)
-
-            If CodInsumos.Trim <> "" Then
-                ' CodInsumos is expected as codes already joined by "','", as in A','B. Each code
-                ' is split out, has its apostrophes doubled and is rejoined, so a quote inside a
-                ' code cannot close the literal.
-                Dim codInsumosLista As String = String.Join("','", Array.ConvertAll(CodInsumos.Split(New String() {"','"}, StringSplitOptions.None), Function(c) Replace(c, "'", "''")))
-                sqlPeriodos &= String.Format(" AND Itens_Proc.CodInsProc_Item IN ('{0}')", codInsumosLista)
-            End If
+                    AND Itens_Proc.NumCotProc_Item = {7}{8}", Empresa, obraSegura, Processo, Cotacao, Empresa, obraSegura, Processo, Cotacao, filtroInsumos)
 
             oItensCotTemp.loadDefaultView(sqlPeriodos)
 
