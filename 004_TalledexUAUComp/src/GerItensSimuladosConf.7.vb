@@ -217,7 +217,7 @@ Partial Public Class GerItensSimuladosConf
                               ON rc.NumPedFrete_ReqComp = pedidos.cod_ped 
                               AND rc.Empresa_ReqComp = pedidos.Empresa_ped 
                               AND rc.Obra_ReqComp = pedidos.Obra_ped
-                              WHERE (ics.QtdeSolicit_ItemServ <> ics.QtdeCot_itemServ) Or (iscs.QtdeSimu_SimcServ <> ISNULL(Ent.Qtde_ent, 0) And ISNULL(NumeroOC_Ocp,0) <> 0)
+                              WHERE ((ics.QtdeSolicit_ItemServ <> ics.QtdeCot_itemServ) Or (iscs.QtdeSimu_SimcServ <> ISNULL(Ent.Qtde_ent, 0) And ISNULL(NumeroOC_Ocp,0) <> 0))
                               AND rc.Empresa_ReqComp IS NULL) AS TabAux
                               GROUP BY Empresa_SimcServ, Obra_SimcServ, NumSimu_SimcServ, Condicao_Simc, NumPedido_Servtemp, TabAux.Cotacao_simcServ, TabAux.NumOc_dproc, Serv_SimcServ, Unid_Servtemp,
 		                               QtdeCot_Servtemp, TabAux.QtdeSimu_SimcServ, Desc_emp, descr_obr, Descr_ins, DtPedido_ped, Tipo_ped, 
