@@ -97,7 +97,7 @@ Partial Public Class GerItensSimuladosConf
 
                 ' The query can return the same order more than once, so an order number already
                 ' present in the text built so far is not added again.
-                If Not mensagem.ToString.Contains(itensReaproveitado.NumPedido_irc) Then
+                If Not mensagem.ToString.Contains(String.Format("Número pedido: {0}{1}", itensReaproveitado.NumPedido_irc, Environment.NewLine)) Then
                     mensagem.AppendLine(String.Format("Número pedido: {0}", itensReaproveitado.NumPedido_irc))
                 End If
 
