@@ -1718,10 +1718,10 @@ Public Class GerJornadaDeTrabalho
             If Not IsNothing(ultimoHistoricoJornadaTrabalhoEmpInfo) Then
 
                 'Corrige o registro do histórico se a data do último histórico não for no mesmo mês do passado como parâmetro.
-                If infoHistoricoNovo.DataInicio_HJornTrabEmp.Month <> ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Month Then
+                If (infoHistoricoNovo.DataInicio_HJornTrabEmp.Year * 12 + infoHistoricoNovo.DataInicio_HJornTrabEmp.Month) <> (ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Year * 12 + ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Month) Then
 
                     'Pergunta se é maior e somente entra se for.
-                    If infoHistoricoNovo.DataInicio_HJornTrabEmp.Month > ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Month Then
+                    If (infoHistoricoNovo.DataInicio_HJornTrabEmp.Year * 12 + infoHistoricoNovo.DataInicio_HJornTrabEmp.Month) > (ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Year * 12 + ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Month) Then
                         ' Já se existir um regime de trabalho anterior, ARRUMAR o mesmo
                         ' com a data de término um mês antes da nova data de início para não ter choque nas informações
                         ' quando o relatório fizer a leitura das datas.
