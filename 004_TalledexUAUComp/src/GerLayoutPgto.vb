@@ -93,9 +93,8 @@ Public Class GerLayoutPgto
             conta = "'" & Replace(conta, "'", "''") & "'"
 
             For Each item As Repositorio.BancoPagamentoEletronicoInfo In listLayout
-                ' This is overwritten on every item, so after the loop it reflects only the last
-                ' layout in the list, active or not.
-                isMistoLayout = item.TipoLayout_pbe = 2 Or item.TipoLayout_pbe = 3
+                ' True after the loop when any layout in the list, active or not, is of type 2 or 3.
+                isMistoLayout = isMistoLayout Or item.TipoLayout_pbe = 2 Or item.TipoLayout_pbe = 3
 
                 If item.Status_bpe Then
                     'Valida Layout Misto com laytou simples, caso blocos de fornecedor e tributo sejam marcados
@@ -117,10 +116,10 @@ Public Class GerLayoutPgto
             Next
 
             ' Reaching here with isLayoutsOk True means there is no active layout, or a single
-            ' active layout that is not type 3. Which message comes back depends on the last
-            ' item's type and on tipoLayoutFornecedorTributo.
+            ' active layout that is not type 3. Which message comes back depends on whether any
+            ' layout in the list is of type 2 or 3.
             If isLayoutsOk Then
-                If Not isMistoLayout And (tipoLayoutFornecedorTributo = LAYOUTMISTOFORNECEDORTRIBUTO Or tipoLayoutFornecedorTributo = 1) Then
+                If Not isMistoLayout And tipoLayoutFornecedorTributo = LAYOUTMISTOFORNECEDORTRIBUTO Then
                     resultadoExecucao.Mensagem = "Ao menos um layout deve estar marcado para utilização."
                     Return resultadoExecucao
                 ElseIf isMistoLayout Then
@@ -572,13 +571,13 @@ Public Class GerLayoutPgto
 
                 ' Lists the accounts from the list that were left unchanged because of a status-3
                 ' process; both the delete and the copy skipped them.
-                .AppendLine("SELECT Conta_Proc FROM Parc_Proc")
+                .AppendLine("SELECT Empresa_proc, banContParc_proc, Conta_Proc FROM Parc_Proc")
                 .AppendLine("INNER JOIN (SELECT * FROM fn_ListEmpBancoConta(" & listaEmpBancoConta & ", ',')) AS ListEmpBancoConta")
                 .AppendLine("   ON Parc_Proc.Empresa_proc = ListEmpBancoConta.Empresa")
                 .AppendLine("   AND Parc_Proc.banContParc_proc = ListEmpBancoConta.Banco")
                 .AppendLine("   AND Parc_Proc.Conta_Proc = ListEmpBancoConta.Conta")
                 .AppendLine("   AND StatusParc_proc = 3")
-                .AppendLine("GROUP BY Conta_Proc")
+                .AppendLine("GROUP BY Empresa_proc, banContParc_proc, Conta_Proc")
 
                 Dim dt As Recordset = sqlDBExecute.LoadSqlRecordset(sql.ToString())
                 ' Sucesso is True only when no account was skipped; Mensagem is filled either way.
@@ -586,10 +585,9 @@ Public Class GerLayoutPgto
                 resultadoExecucao.Mensagem = "As seguintes contas não tiveram suas configurações alteradas, pois possui processos de pagamento enviado ao banco:"
                 While Not dt.EOF
                     sql.Clear()
-                    ' Only the account comes from the query, which groups by account alone; the
-                    ' company and bank shown are the base ones.
-                    sql.AppendFormat("Empresa: {0} ", empresaBase)
-                    sql.AppendFormat("Banco: {0} ", banco)
+                    ' The company, bank and account shown all come from the query.
+                    sql.AppendFormat("Empresa: {0} ", dt.Fields("Empresa_proc").Value)
+                    sql.AppendFormat("Banco: {0} ", dt.Fields("banContParc_proc").Value)
                     sql.AppendFormat("Conta: {0} ", dt.Fields("Conta_Proc").Value)
                     resultadoExecucao.Mensagem &= vbCrLf & sql.ToString()
                     dt.MoveNext()
@@ -621,6 +619,7 @@ Public Class GerLayoutPgto
         Dim strSQL As New StringBuilder
         Dim resultadoExecucao As New ResultadoExecucao
         Dim transacao As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
+        Dim transacaoIniciada As Boolean = False
 
         Try
             'validando para caso esteja logado um processo de pagamento seja impedido de excluir a configuração
@@ -643,6 +642,7 @@ Public Class GerLayoutPgto
             End If
 
             transacao.BeginTransaction()
+            transacaoIniciada = True
             ' The comment is written before the delete because it reads the account's rows to
             ' learn the layout numbers; afterwards it would find none.
             GeraComentarioExclusaoConfiguracao(empresa, banco, conta, usuario)
@@ -663,6 +663,9 @@ Public Class GerLayoutPgto
 
             Return resultadoExecucao
         Catch ex As Exception
+            If transacaoIniciada Then
+                transacao.RollbackTransaction()
+            End If
             Throw
         End Try
     End Function
