@@ -199,6 +199,8 @@ Partial Public Class GerLicFunc
                     .AppendFormat(", {0} = {1} ", "QtdeDiasEmpresa_LF", _LicFunc.Parameters.QtdeDiasEmpresa_LF.Name)
                 End If
 
+                .AppendFormat(", {0} = {1} ", "UsrAlt_LF", _LicFunc.Parameters.UsrAlt_LF.Name)
+
                 .Append("WHERE ")
                 .AppendFormat("{0} = {1} ", "NumCapRH_LF", _LicFunc.Parameters.NumCapRH_LF.Name)
                 .AppendFormat(" And {0} = {1} ", "Num_LF", _LicFunc.Parameters.Num_LF.Name)
