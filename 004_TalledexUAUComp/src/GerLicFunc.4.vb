@@ -35,7 +35,7 @@ Partial Public Class GerLicFunc
 
                 ' The chain ends when the previous-absence number is null or 0. Otherwise the
                 ' predecessor's total is added recursively.
-                If colLicFunc.IsColumnNull("NumAnt_LF") Or colLicFunc.NumAnt_LF = 0 Then
+                If colLicFunc.IsColumnNull("NumAnt_LF") OrElse colLicFunc.NumAnt_LF = 0 Then
                     Return CInt(dblQtdeDiasAfast)
                 Else
                     dblQtdeDiasAfast = dblQtdeDiasAfast + RetornaDiasAfasAnteriores(colLicFunc.NumCapRhAnt_LF, colLicFunc.NumAnt_LF, colLicFunc.NumMotAnt_LF)
@@ -103,7 +103,7 @@ Partial Public Class GerLicFunc
 
             colLicFunc = ConsultarLicFuncPorChave(infoLicFunc)
             If colLicFunc.RowCount > 0 Then
-                If colLicFunc.IsColumnNull("NumAnt_LF") Or colLicFunc.NumAnt_LF = 0 Then
+                If colLicFunc.IsColumnNull("NumAnt_LF") OrElse colLicFunc.NumAnt_LF = 0 Then
                     Return colLicFunc.DataIni_LF
                 Else
                     Return RetornaDataInicioMaternidade(colLicFunc.NumCapRhAnt_LF, colLicFunc.NumAnt_LF, colLicFunc.NumMotAnt_LF)
@@ -144,7 +144,7 @@ Partial Public Class GerLicFunc
                         Return DateAdd(DateInterval.Day, -13, colLicFunc.DataRet_LF)
                     Else
 
-                        infoLicFunc.NumCapRH_LF = colLicFunc.NumCapRH_LF
+                        infoLicFunc.NumCapRH_LF = colLicFunc.NumCapRhAnt_LF
                         infoLicFunc.Num_LF = colLicFunc.NumAnt_LF
                         infoLicFunc.NumMot_LF = colLicFunc.NumMotAnt_LF
 
@@ -587,7 +587,7 @@ Partial Public Class GerLicFunc
         If colLicFunc.RowCount > 0 Then
             dblQtdeDiasPagos = Dbl(colLicFunc.QtdeDiasEmpresa_LF)
 
-            If IsDBNull(colLicFunc.NumAnt_LF) Or colLicFunc.NumAnt_LF = 0 Then
+            If colLicFunc.IsColumnNull("NumAnt_LF") OrElse colLicFunc.NumAnt_LF = 0 Then
                 Return dblQtdeDiasPagos
             Else
                 dblQtdeDiasPagos = dblQtdeDiasPagos + RetornaDiasAfasPagoEmpresa(colLicFunc.NumCapRhAnt_LF, colLicFunc.NumAnt_LF, colLicFunc.NumMotAnt_LF)
