@@ -91,6 +91,7 @@ Partial Public Class GerLicFunc
                                     ' skipped, so the recordset order matters.
                                     If (rsLicFunc.Fields("NumLF").Value & rsLicFunc.Fields("NumMot").Value & rsLicFunc.Fields("NumCapRH").Value) <> strNumLFMot Then
                                         strNumLFMot = (rsLicFunc.Fields("NumLF").Value & rsLicFunc.Fields("NumMot").Value & rsLicFunc.Fields("NumCapRH").Value)
+                                        objLicFuncCompara = New LicFuncInfo
                                         objLicFuncCompara.Num_LF = rsLicFunc.Fields("NumLF").Value
                                         objLicFuncCompara.NumMot_LF = rsLicFunc.Fields("NumMot").Value
                                         objLicFuncCompara.NumCapRH_LF = rsLicFunc.Fields("NumCapRH").Value
@@ -169,6 +170,7 @@ Partial Public Class GerLicFunc
                                 ' DiasIden_MotL.
                                 intQtdeDiasPerda = intQtdeDiasPerda + (DateDiff(DateInterval.Day, objLicFunc.DataIni_LF, objLicFunc.DataRet_LF) - objLicFunc.GetColumn("DiasIden_MotL"))
                             End If
+                            objLicFunc.MoveNext()
                         Next
                         If intQtdeDiasPerda > 0 Then
                             objParametroFolha = objCalculoFolha.RetornaParametroFolha()
@@ -292,7 +294,7 @@ Partial Public Class GerLicFunc
                         If dtmDataRet <> dtmDataRetorno Then
                             rs.Filter = ""
                             rs.MoveFirst()
-                            rs.Filter = "Num_LF <> " & CInt(infoLicFunc.Num_LF) & " AND DataIni_LF > " & infoLicFunc.DataIni_LF
+                            rs.Filter = "Num_LF <> " & CInt(infoLicFunc.Num_LF) & " AND DataIni_LF > " & DataFiltro(infoLicFunc.DataIni_LF)
                             If Not rs.EOF Then
                                 Result.Sucesso = True
                                 Result.AddMensagem("Não é possível excluir a data de retorno, pois existe afastamento cadastrado com data superior.")
@@ -385,7 +387,7 @@ Partial Public Class GerLicFunc
                 If Not rs.EOF Then
                     rs.Filter = ""
                     rs.MoveFirst()
-                    rs.Filter = "Num_LF <> " & CInt(infoLicFunc.Num_LF) & " AND DataIni_LF >= " & infoLicFunc.DataIni_LF & " AND DataIni_LF <= " & dtmDataRetorno
+                    rs.Filter = "Num_LF <> " & CInt(infoLicFunc.Num_LF) & " AND DataIni_LF >= " & DataFiltro(infoLicFunc.DataIni_LF) & " AND DataIni_LF <= " & DataFiltro(dtmDataRetorno)
                     If Not rs.EOF Then
                         Result.Sucesso = True
                         Result.AddMensagem("Existe afastamento cadastrado com a data de início entre o período informado.")
@@ -423,6 +425,10 @@ Partial Public Class GerLicFunc
             Throw
         End Try
 
+    End Function
+
+    Private Shared Function DataFiltro(ByVal dtm As Date) As String
+        Return "#" & dtm.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
     End Function
 
 #End Region
