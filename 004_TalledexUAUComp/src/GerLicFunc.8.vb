@@ -65,7 +65,11 @@ Partial Public Class GerLicFunc
                 .AppendLine($"			WHERE  MotivoLic.CodMotAfast_MotL <> { EnumMotivoAfastamento.FeriasESocial.Codigo }")
 
                 If Not String.IsNullOrEmpty(strObras) Then
-                    .Append($"    AND CapRhEmpresa.Obra_CapEmp IN ({ strObras })")
+                    If String.IsNullOrEmpty(strEmpresa) Then
+                        .Append($"    AND LicFunc.NumCapRH_LF IN (SELECT NumCapRh_CapEmp FROM CapRhEmpresa WHERE Obra_CapEmp IN ({ strObras }))")
+                    Else
+                        .Append($"    AND CapRhEmpresa.Obra_CapEmp IN ({ strObras })")
+                    End If
                 End If
 
                 If Not String.IsNullOrEmpty(strEmpresa) Then
@@ -77,7 +81,7 @@ Partial Public Class GerLicFunc
                 .AppendLine($"{ "                      OR (LicFunc.DataIni_LF BETWEEN  " + MetodosGerais.FormatarDataBD(dtDataInicio, False) + " AND " + MetodosGerais.FormatarDataBD(dtDataTermino, False) + ")" }")
                 .AppendLine($"{ "                      OR (DataIni_LF < " + MetodosGerais.FormatarDataBD(dtDataInicio, False) + " AND (DataRet_LF IS NULL OR DataRet_LF > " + MetodosGerais.FormatarDataBD(dtDataTermino, False) + ")))" }")
 
-                If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+                If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                     .AppendFormat("                 AND NumCapRH_LF IN ({0})", codigoFuncionario)
                 End If
 
@@ -228,8 +232,9 @@ Partial Public Class GerLicFunc
                 .Where.NumCapRH_LF.Value = numeroCapacitacao
                 .Where.DataIni_LF.Operator = DAL.WhereParameter.Operand.Less_Than_or_Equal_To
                 .Where.DataIni_LF.Value = dataComparacao
-                .Where.DataIni_LF.Operator = DAL.WhereParameter.Operand.Greater_Than_or_Equal_To
-                .Where.DataIni_LF.Value = dataTransferencia
+                Dim parametroDataIni As Object = New DAL.WhereParameter("DataIni_LF", _LicFunc.Parameters.DataIni_LF, DAL.WhereParameter.Operand.Greater_Than_or_Equal_To)
+                parametroDataIni.Value = dataTransferencia
+                .Query.AddWhereParemeter(parametroDataIni)
                 .Query.AddConjunction(DAL.WhereParameter.Conj.AND_)
                 .Query.OpenParenthesis()
                 Dim parametroDataRet As Object = New DAL.WhereParameter("DataRet_LF", _LicFunc.Parameters.DataRet_LF, DAL.WhereParameter.Operand.Equal)
