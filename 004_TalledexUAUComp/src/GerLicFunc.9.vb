@@ -322,11 +322,11 @@ Partial Public Class GerLicFunc
                 .AppendLine("        ON MotivoLic.NumMot_MotL = LicFunc.NumMot_LF ")
                 .AppendLine($"WHERE LicFunc.NumCapRH_LF = {numeroCapacitacao}")
                 ' An absence matches when it starts inside the period, returns inside it, or
-                ' started before it and has no return date yet. The outer parentheses keep these
+                ' started before it and has no return date yet or returns after it. The outer parentheses keep these
                 ' three alternatives tied to the employee filter.
                 .AppendLine($"  AND (LicFunc.DataIni_LF  BETWEEN  {MetodosGerais.FormatarDataBD(dataInicio)} AND {MetodosGerais.FormatarDataBD(dataRetorno)} ")
                 .AppendLine($"  OR DataRet_LF BETWEEN  {MetodosGerais.FormatarDataBD(dataInicio)} AND {MetodosGerais.FormatarDataBD(dataRetorno)} ")
-                .AppendLine($"  OR (DataIni_LF < {MetodosGerais.FormatarDataBD(dataInicio)} AND DataRet_LF IS NULL))")
+                .AppendLine($"  OR (DataIni_LF < {MetodosGerais.FormatarDataBD(dataInicio)} AND (DataRet_LF IS NULL OR DataRet_LF > {MetodosGerais.FormatarDataBD(dataRetorno)})))")
                 ' Rows come out in order of start date.
                 .AppendLine("ORDER BY DataIni_LF")
 
