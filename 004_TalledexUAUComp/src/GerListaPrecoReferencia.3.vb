@@ -20,9 +20,9 @@ Partial Public Class GerListaPrecoReferencia
                                                   " WHEN Status_lpr = 2 THEN '2 - Aprovada'" &
                                                   " WHEN Status_lpr = 3 THEN '3 - Migrada'" &
                                              " ELSE '' END", "Desc_Status")
-                ' When the left join finds no composition, Descr_comp is NULL and the string
-                ' concatenation gives NULL rather than the code alone.
-                .Query.AddResultExpression("CASE WHEN CodServFrete_lpr IS NOT NULL THEN CodServFrete_lpr + ' ' + Descr_comp ELSE ''  END", "ServicoFrete")
+                ' When the left join finds no composition, Descr_comp is NULL and is taken as an
+                ' empty string, so the code alone is kept.
+                .Query.AddResultExpression("CASE WHEN CodServFrete_lpr IS NOT NULL THEN CodServFrete_lpr + ' ' + COALESCE(Descr_comp, '') ELSE ''  END", "ServicoFrete")
                 .Query.AddResultExpression("CASE WHEN Tipo_lpr = 0 THEN '0 - Básica'" &
                                                   " WHEN Tipo_lpr = 1 THEN '1 - Acordo corp.'" &
                                              " ELSE '' END", "Desc_Tipo")
@@ -402,8 +402,8 @@ Partial Public Class GerListaPrecoReferencia
                 .Query.Load("AND")
             End With
 
-            ' 0 is returned only when the load brings back no row.
-            If objAproLista.RowCount > 0 Then
+            ' 0 is returned when the load brings back no row or no maximum.
+            If objAproLista.RowCount > 0 AndAlso Not IsDBNull(objAproLista.GetColumn("NumLista")) Then
                 Return CInt(objAproLista.GetColumn("NumLista"))
             Else
                 Return 0
