@@ -305,6 +305,7 @@ Partial Public Class GerListaPrecoReferencia
             Else
                 ' Lists that are not agreements get a fixed layout with no optional columns
                 ' and no calculated columns.
+                _colunasCalculadas = Nothing
                 strColunas.Append("CodigoListaUAU,CodigoFornecedor,DescricaoFornecedor,Email")
                 strColunas.Append("|CodigoListaUAU,CodigoFornecedor,Identificador,CodigoItem,Descricao,Unidade,Preco")
             End If
