@@ -38,7 +38,7 @@ Partial Public Class GerListaPrecoReferencia
                         AND ListaPrecoReferForn.CodForn_lprf = {9}",
                             If(colunas.Contains("CodigoListaUAU"), "NumLista_lprf,", ""),
                             If(colunas.Contains("CodigoFornecedor"), "CodForn_lprf,", ""),
-                            If(colunas.Contains("Contato"), ",Contato_lprf", ""),
+                            If(colunas.Replace("FoneContato", "").Contains("Contato"), ",Contato_lprf", ""),
                             If(colunas.Contains("FoneContato"), ",FoneContato_lprf", ""),
                             If(colunas.Contains("PrecoMinFOB"), ",ValorMinPedFOB_lprf", ""),
                             If(colunas.Contains("PrecoMinCIF"), ",ValorMinPedCIF_lprf", ""),
@@ -428,6 +428,8 @@ Partial Public Class GerListaPrecoReferencia
                 ElseIf ItensListaPreco.GetColumn("TipoFrete_ilprf") = 1 And String.IsNullOrEmpty(ItensListaPreco.GetColumn("CodServFrete_lpr").ToString()) Then
                     MensagemPorItem.AppendLine(String.Format("{0}{1}Para o tipo de frete FOB deve ser informado o serviço de frete.", CampoObrigatorio, CampoObrigatorio))
                 End If
+
+                lstItensFornecedor = ConsultarItensFornecedorListaPrecoReferencia(numerolista, ItensListaPreco.CodForn_ilprf, False, "'" & ItensListaPreco.CodIns_ilprf & "'", -1).GetToList(Of ItensListaPrecoReferFornInfo)
 
                 ResultPorItem = ValidaCamposObrigatoriosPorFornItem(numerolista, lstCamposObrigatorios, lstFornecedoresItens, lstItensFornecedor, 1)
 
