@@ -321,7 +321,7 @@ Public Class GerLocalAtendimento
             oLocalAtendimento.Query.Load("AND")
 
             If (Not oLocalAtendimento.DefaultView.EOF) Then
-                Return RetornaValorStatusLocalAtendimento(oLocalAtendimento.DefaultView.Fields("AtInat_Lca").Value = True)
+                Return CByte(oLocalAtendimento.DefaultView.Fields("AtInat_Lca").Value)
 
             End If
         Catch ex As Exception
@@ -433,7 +433,7 @@ Public Class GerLocalAtendimento
 
             Return Trim(strConcatena)
         Catch
-            Return Trim(strConcatena)
+            Throw
         End Try
     End Function
 
