@@ -326,6 +326,11 @@ Public Class GerLocalAtendimentoFila
                ' taken, together with its current order.
                If CodPes_sfc.Equals(-1) Then
                    CodPes_sfc = ConsultarPrimeiroCorretorLive(NumStd_sfc, DataCadStd_sfc)
+                   If CodPes_sfc.Equals(-1) Then
+                       oTransaction.RollbackTransaction()
+                       Throw New ExceptionValidacaoUAU("Não há corretor disponível no stand " & NumStd_sfc & ", data de cadastro " & DataCadStd_sfc & "." & Environment.NewLine & Environment.NewLine & _
+                      "Não será possível vincular o prospect ao corretor na fila de atendimento!")
+                   End If
                    Ordem_sfc = ConsultarOrdemCorretorFilaAtendimento(NumStd_sfc, DataCadStd_sfc, CodPes_sfc)
                End If
 
