@@ -1135,9 +1135,9 @@ Public Class GerLocalidade
 
                 'Verifica se a UF da Empresa é Valida
                 ufMgr = ConsultarCadastroUF(strUf)
-                ' The UF lookup uses Like, so more than one matching row discards the company UF
+                ' The UF lookup uses Like, so zero or several matching rows discard the company UF
                 ' in favour of the street's city.
-                If ufMgr.RowCount > 1 Then
+                If ufMgr.RowCount <> 1 Then
                     strUf = ""
                 Else
                     strNacao = CStr(ufMgr.GetColumn(CadastroUFMetadata.ColumnNames.Codigo_Nacao))
@@ -1846,7 +1846,7 @@ Public Class GerLocalidade
                 Return $"O nome do diretório está fora do padrão necessário para importação, deve ser mês e ano. Exemplo: 0120"
             End If
 
-            If CInt(nomeDiretorio.Substring(0, 2)) > 13 Or CInt(nomeDiretorio.Substring(0, 2)) < 1 Or CInt(nomeDiretorio.Substring(2, 2)) > 100 Then
+            If CInt(nomeDiretorio.Substring(0, 2)) > 12 Or CInt(nomeDiretorio.Substring(0, 2)) < 1 Or CInt(nomeDiretorio.Substring(2, 2)) > 100 Then
                 Return $"O nome do diretório está fora do padrão necessário para importação, deve ser mês e ano. Exemplo: 0120"
             End If
         Else
