@@ -30,15 +30,15 @@ Public Class GerLogApi
         Try
             ' Nothing or an empty list writes no row.
             If Data Is Nothing OrElse Data.Count = 0 Then Exit Sub
-            ' The task reads Data when it runs, not when this method is called. Replacing Data
-            ' before then changes what is stored. Errors inside the task never reach this Try,
-            ' which only covers starting it.
+            ' The task stores a copy of Data taken when this method is called. Errors inside the
+            ' task never reach this Try, which only covers starting it.
+            Dim copiaData As List(Of Object) = New List(Of Object)(Data)
             Task.Run(Sub()
                          Dim compactador = New Compactador
                          Dim logEntity As LogUAUApiInfo = New LogUAUApiInfo
                          Dim logApiBo As LogUAUApi = New LogUAUApi
 
-                         logEntity.Log_luapi = compactador.CompactarObjectString(Data)
+                         logEntity.Log_luapi = compactador.CompactarObjectString(copiaData)
 
                          logApiBo.Insert(logEntity)
 
