@@ -226,6 +226,10 @@ Public Class GerLogSql
                 objStringBulder = Nothing
             End If
             If Not entidadeLogSql Is Nothing Then
+                If entidadeLogSql.NotRecommendedConnection IsNot Nothing Then
+                    entidadeLogSql.NotRecommendedConnection.Close()
+                    entidadeLogSql.NotRecommendedConnection = Nothing
+                End If
                 entidadeLogSql = Nothing
             End If
             If Not objListParam Is Nothing Then
