@@ -213,9 +213,9 @@ Public Class GerLogUsoSistema
             .Query.AddResultColumn(.ColumnNames.Data_lus)
             .Query.AddResultColumn(.ColumnNames.Telarecurso_lus)
             .Query.AddResultColumn(.ColumnNames.Detalhe_lus)
-            ' COUNT gives the number of rows in each group, not the sum of their uses. Two rows
-            ' with Qtdeuso_lus 3 and 5 report 2.
-            .Query.AddResultColumn("COUNT(Qtdeuso_lus)", .ColumnNames.Qtdeuso_lus)
+            ' SUM gives the total of the uses in each group. Two rows with Qtdeuso_lus 3 and 5
+            ' report 8.
+            .Query.AddResultColumn("SUM(Qtdeuso_lus)", .ColumnNames.Qtdeuso_lus)
             .Query.AddResultColumn(.ColumnNames.BancoTipoProducao_lus)
             .Query.AddGroupBy(.ColumnNames.Modulo_lus)
             .Query.AddGroupBy(.ColumnNames.Usuario_lus)
@@ -338,6 +338,14 @@ Public Class GerLogUsoSistema
 
             ' On failure the buffered entries are discarded and the error is not rethrown, so
             ' callers never learn that the write failed.
+            If Not logUsoSis.NotRecommendedConnection Is Nothing Then
+                Try
+                    logUsoSis.NotRecommendedConnection.Close()
+                Catch
+                End Try
+                logUsoSis.NotRecommendedConnection = Nothing
+            End If
+
             ListaLogUsoSistema.Clear()
 
         Finally
@@ -363,7 +371,9 @@ Public Class GerLogUsoSistema
         Try
 
             ' Writes whatever is buffered, of any size, and empties the buffer.
-            InserirLogsUsoSistemaComStringSQL()
+            SyncLock ListaLogUsoSistema
+                InserirLogsUsoSistemaComStringSQL()
+            End SyncLock
 
         Catch ex As Exception
 
@@ -401,23 +411,27 @@ Public Class GerLogUsoSistema
 
             ' The stack enumerates newest first. After pushes A, B, C the result is "C;B;A;".
             ' Exactly five entries takes the ElseIf branch, and with none nothing is appended.
-            If PilhaCincoUltimosFormularios.Count > 5 Then
+            SyncLock PilhaCincoUltimosFormularios
 
-                For iItem As Integer = 0 To 4
+                If PilhaCincoUltimosFormularios.Count > 5 Then
 
-                    strRetorno.Append(PilhaCincoUltimosFormularios(iItem) & ";")
+                    For iItem As Integer = 0 To 4
 
-                Next
+                        strRetorno.Append(PilhaCincoUltimosFormularios(iItem) & ";")
 
-            ElseIf PilhaCincoUltimosFormularios.Count > 0 Then
+                    Next
 
-                For Each formulario As String In PilhaCincoUltimosFormularios
+                ElseIf PilhaCincoUltimosFormularios.Count > 0 Then
 
-                    strRetorno.Append(formulario & ";")
+                    For Each formulario As String In PilhaCincoUltimosFormularios
 
-                Next
+                        strRetorno.Append(formulario & ";")
 
-            End If
+                    Next
+
+                End If
+
+            End SyncLock
 
             Return strRetorno.RetornaString
 
