@@ -207,6 +207,7 @@ Public Class GerLotacaoTributaria
         Dim compatibilidadeDados As New CompatibilidadeDadosESocial
         Dim EmpresaESocial As New EmpresaESocial
         Dim msgUsuario As New GerMensagem
+        Dim fpasCompativel As Boolean = True
         Dim LotacaoTrib As New LotacaoTributaria
         Try
             infoFPASClassTrib.Sucesso = True
@@ -231,10 +232,11 @@ Public Class GerLotacaoTributaria
                             ' While codigoFPAS is Nothing, this comparison is not True, so the
                             ' first row with an FPAS always goes to the Else branch.
                             If codigoFPAS = LotacaoTrib.Fpas_LotTrib Then
-                                msgUsuario.AdicioneMensagemErroPadraoUAU(String.Format("{0}|{1}|{2}|{3}|{4}", LotacaoTrib.EmpObr_LotTrib, LotacaoTrib.CodObr_LotTrib, LotacaoTrib.Num_LotTrib, LotacaoTrib.Fpas_LotTrib, "A classificação informada ficará incompatível com o FPAS da lotação tributária."))
+                                If Not fpasCompativel Then msgUsuario.AdicioneMensagemErroPadraoUAU(String.Format("{0}|{1}|{2}|{3}|{4}", LotacaoTrib.EmpObr_LotTrib, LotacaoTrib.CodObr_LotTrib, LotacaoTrib.Num_LotTrib, LotacaoTrib.Fpas_LotTrib, "A classificação informada ficará incompatível com o FPAS da lotação tributária."))
                             Else
                                 codigoFPAS = LotacaoTrib.Fpas_LotTrib
-                                If Not compatibilidadeDados.FpasCompativelClassificacaoTributaria(codigoFPAS.Value, codigoClassificacao) Then
+                                fpasCompativel = compatibilidadeDados.FpasCompativelClassificacaoTributaria(codigoFPAS.Value, codigoClassificacao)
+                                If Not fpasCompativel Then
                                     infoFPASClassTrib.Sucesso = False
                                     msgUsuario.AdicioneMensagemErroPadraoUAU(String.Format("{0}|{1}|{2}|{3}|{4}", LotacaoTrib.EmpObr_LotTrib, LotacaoTrib.CodObr_LotTrib, LotacaoTrib.Num_LotTrib, LotacaoTrib.Fpas_LotTrib, "A classificação informada ficará incompatível com o FPAS da lotação tributária."))
                                 End If
@@ -486,6 +488,18 @@ Public Class GerLotacaoTributaria
         Dim geralocacao As New GerCapRhAlocacao
 
         Try
+            infoAlocacao.Empresa_CapRhAloc = infoLotacao.EmpObr_LotTrib
+
+            If (Not infoLotacao.IsColumnNull("CodObr_LotTrib")) Then
+                infoAlocacao.Obra_CapRhAloc = infoLotacao.CodObr_LotTrib
+            End If
+
+            If geralocacao.ConsultarAlocacaoPorInfo(infoAlocacao).RowCount > 0 Then
+                result.Sucesso = False
+                result.Mensagem = "Existe(m) funcionário(s) alocado(s) nesta lotação tributária."
+                Return result
+            End If
+
             ' Third-party rows are keyed by Num_LotTrib and are deleted first. If that fails, the
             ' lotação itself is left untouched.
             result.Sucesso = repositoryTerceiro.ExcluirPorNumLotaTrib(infoLotacao.Num_LotTrib)
@@ -497,18 +511,6 @@ Public Class GerLotacaoTributaria
             result.Sucesso = repositorylotacao.Excluir(infoLotacao)
             If Not result.Sucesso Then
                 result.Mensagem = "Erro ao excluir a lotação tributária."
-                Return result
-            End If
-
-            infoAlocacao.Empresa_CapRhAloc = infoLotacao.EmpObr_LotTrib
-
-            If (Not infoLotacao.IsColumnNull("CodObr_LotTrib")) Then
-                infoAlocacao.Obra_CapRhAloc = infoLotacao.CodObr_LotTrib
-            End If
-
-            If geralocacao.ConsultarAlocacaoPorInfo(infoAlocacao).RowCount > 0 Then
-                result.Sucesso = False
-                result.Mensagem = "Existe(m) funcionário(s) alocado(s) nesta lotação tributária."
                 Return result
             End If
             result.Sucesso = True
@@ -562,6 +564,7 @@ Public Class GerLotacaoTributaria
                 Dim numero As Integer
                 If Integer.TryParse(codigo.Trim, numero) Then codigosEmpresa.Add(numero.ToString)
             Next
+            If codigosEmpresa.Count = 0 Then Return resultado
             ' Lists type '02' lotações whose site has neither a tomador nor a tomador person. Any
             ' row found fails the validation.
             Dim sqlSelect As String = $"  SELECT EmpObr_LotTrib, CodObr_LotTrib, Obras.descr_obr
