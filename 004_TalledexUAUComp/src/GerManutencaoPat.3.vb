@@ -253,7 +253,7 @@ Partial Public Class GerManutencaoPat
                 ' Each item becomes one parenthesised group of insumo, empresa, obra and pedido
                 ' conditions, and the groups are joined with OR.
                 If ListaParametros.Count > 0 Then
-                    .Query.AddConjunction(WhereParameter.Conj.OR_)
+                    .Query.AddConjunction(WhereParameter.Conj.AND_)
                     .Query.OpenParenthesis()
                     For Each Item In ListaParametros
                         If Contador = 0 Then
