@@ -368,11 +368,11 @@ Partial Public Class GerManutencaoPat
                         DescontoFornecedor.CodigoFornecedor = CodFornecedor
                         DescontoFornecedor.ValorDesconto = 0
                         DescontoFornecedor.ValorItensTotal = 0
-                        ' The company, quotation, simulation and condition keys are read with
-                        ' GetColumn from the current row of TotalDesconto, not from the item being
+                        ' The company, quotation and simulation keys are read with GetColumn from
+                        ' the current row of TotalDesconto; the condition comes from the item being
                         ' visited.
                         repDescCot = ConsultarDescontosCotacao(TotalDesconto.GetColumn("Empresa_Simc"), CodFornecedor, TotalDesconto.GetColumn("Cotacao_simc"),
-                                  TotalDesconto.GetColumn("NumSimu_Simc"), TotalDesconto.GetColumn("Condicao_Simc"))
+                                  TotalDesconto.GetColumn("NumSimu_Simc"), item.CondicaoDescCot_DescAcrMnt)
                         If Not repDescCot Is Nothing AndAlso repDescCot.DefaultView.RecordCount > 0 Then
                             DescontoFornecedor.ValorDesconto = repDescCot.GetInfoData.Desconto_DescCot
                             ' The supplier's item total is filled only when a discount row exists;
