@@ -201,6 +201,12 @@ Partial Public Class GerManutencaoPat
 
 
             resultado.Sucesso = True
+            ' When Alterar is set, the simulation's old discounts are deleted before anything
+            ' is written, so a recalculation that totals zero also removes them.
+            If Alterar Then
+                ExcluirDescAcrescVinculadosSimulacao(CodigoEmpresa, NumeroCotacao, NumeroSimulacao, CodigoFornecedor)
+                Alterar = False
+            End If
             ' With no rows, or with discounts that add up to zero, nothing is written and the
             ' untouched consistency result is returned.
             If Infos Is Nothing OrElse Infos.Sum(Function(desc) desc.Valor_DescAcrMnt) = 0 Then
@@ -214,9 +220,9 @@ Partial Public Class GerManutencaoPat
                     Info.NumSeq_DescAcrMnt = IIf(Alterar, -1, 0)
                     Repositorio = ConsultarDescAcrescManut(Info, True, True)
 
-                    ' The simulation's old discounts are deleted only for the first order that
-                    ' already has records while Alterar is set. Clearing Alterar keeps the
-                    ' deletion from running again and wiping rows this loop has just written.
+                    ' The simulation's old discounts were already deleted before the loop and
+                    ' Alterar was cleared, so this deletion does not run and cannot wipe rows
+                    ' this loop has just written.
                     If Alterar AndAlso Repositorio IsNot Nothing AndAlso Repositorio.DefaultView.RecordCount > 0 Then
                         ExcluirDescAcrescVinculadosSimulacao(CodigoEmpresa, NumeroCotacao, NumeroSimulacao, CodigoFornecedor)
                         Alterar = False
@@ -405,6 +411,7 @@ Partial Public Class GerManutencaoPat
                 ' Only a total strictly below zero is rejected; a discount that brings an
                 ' order to exactly zero is accepted.
                 If vlSubtotal < 0 Then
+                    resultadoDigitacaoRateio = New ResultadoExecucao
                     resultadoDigitacaoRateio.Sucesso = False
                     resultadoDigitacaoRateio.AddMensagem(String.Format("Nº Manutenção: {0} , patrimônio: '{1}' e nº patrimônio : {2}, Total c/ desconto: {3}" & vbCrLf, numeroManutencao, codPat, numeroPatrimonio, vlSubtotal.ToString))
 
