@@ -215,14 +215,16 @@ Public Class GerMeioPagamento
         Dim obrEstabelecimentoObra As New Repositorio.EstabelecimentosObras()
         Try
 
-            With obrEstabelecimentoObra
+            With obrEstabelecimento
 
                 .Joins.Add("EstabelecimentosObras", JoinParameter.enumJoinType.Inner)
-                .Joins("EstabelecimentosObras").NumEst_esob.JoinColumn = "Num_Est"
+                .Joins("EstabelecimentosObras").Num_est.JoinColumn = "NumEst_esob"
 
-                obrEstabelecimento.Where.Empresa_est.Value = empresa
-                .Where.Obra_esob.Value = obra
-                obrEstabelecimento.Query.Load()
+                .Where.Empresa_est.Value = empresa
+                obrEstabelecimentoObra.Where.Obra_esob.Operator = WhereParameter.Operand.Equal
+                obrEstabelecimentoObra.Where.Obra_esob.Value = obra
+                .Query.AddWhereParemeter(obrEstabelecimentoObra.Where.Obra_esob)
+                .Query.Load()
             End With
 
             Return obrEstabelecimento
@@ -1476,12 +1478,12 @@ Public Class GerMeioPagamento
                     .Where.NumModalidade_tad.Operator = WhereParameter.Operand.Different
                     .Where.NumModalidade_tad.Value = 0
                     .Where.TipoMovimentacao_tad.Value = tipoBaixaTaxa
-                    ' With a positive numParcela, NumParcelas_tad is compared with numParcela
-                    ' using the GreaterThan operand. With zero or a negative value, only rows
+                    ' With a positive numParcela, NumParcelas_tad must be at least numParcela
+                    ' (GreaterThan numParcela - 1). With zero or a negative value, only rows
                     ' without an installment count match.
                     If numParcela > 0 Then
                         .Where.NumParcelas_tad.Operator = WhereParameter.Operand.GreaterThan
-                        .Where.NumParcelas_tad.Value = numParcela
+                        .Where.NumParcelas_tad.Value = numParcela - 1
                     Else
                         .Where.NumParcelas_tad.Operator = WhereParameter.Operand.IsNull
                         .Where.NumParcelas_tad.Value = WhereParameter.Operand.IsNull
@@ -1576,6 +1578,7 @@ Public Class GerMeioPagamento
             End With
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
@@ -1607,6 +1610,7 @@ Public Class GerMeioPagamento
                 End If
             End With
         Catch ex As Exception
+            Throw
         End Try
 
     End Function
