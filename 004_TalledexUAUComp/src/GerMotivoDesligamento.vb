@@ -141,6 +141,10 @@ Public Class GerMotivoDesligamento
                 IResultado.Sucesso = False
             End If
 
+            If IResultado.Sucesso = True Then
+                IResultado.LimparMensagem()
+            End If
+
             Return IResultado
         Catch ex As Exception
             Throw
@@ -257,8 +261,8 @@ Public Class GerMotivoDesligamento
         codigos.Add(MotivoDesligamento36.Codigo)
         codigos.Add(MotivoDesligamento43.Codigo)
         codigos.Add(MotivoDesligamento44.Codigo)
-        ' The motive is matched as text inside the comma-joined list of codes.
-        Return String.Join(",", codigos).Contains(motivoDesligamento)
+        ' The motive must equal one of the codes in the list.
+        Return codigos.Contains(motivoDesligamento)
 
     End Function
 
@@ -327,7 +331,7 @@ Public Class GerMotivoDesligamento
         codigos.Add(MotivoDesligamento47.Codigo)
         codigos.Add(MotivoDesligamento48.Codigo)
         codigos.Add(MotivoDesligamento49.Codigo)
-        Return String.Join(",", codigos).Contains(motivoDesligamento)
+        Return codigos.Contains(motivoDesligamento)
 
     End Function
 
