@@ -387,6 +387,16 @@ Public Class GerNumControl
 
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
+            If disposing Then
+                For Each conn As UAUADODB.Connection In New UAUADODB.Connection() {_DbConnectionTeste, _DbConnectionTeste2, _DbConnectionTeste3}
+                    If conn IsNot Nothing AndAlso conn.State <> UAUADODB.ObjectStateEnum.adStateClosed Then
+                        conn.Close()
+                    End If
+                Next
+                _DbConnectionTeste = Nothing
+                _DbConnectionTeste2 = Nothing
+                _DbConnectionTeste3 = Nothing
+            End If
         End If
         Me.disposedValue = True
     End Sub
