@@ -247,7 +247,7 @@ Partial Public Class GerObras
                         .Where.Configuracao_cfg.Value = "WFolhaCEIEmpresa"
                         .Where.Tipo_cfg.Value = 11
                         .Query.Load()
-                        If Config.RowCount > 1 Then
+                        If Config.RowCount > 0 Then
                             identificadorEmpresaObraOrigem = .Valor_cfg
                         End If
                     End With
@@ -269,7 +269,7 @@ Partial Public Class GerObras
                         .Where.Configuracao_cfg.Value = "WFolhaCEIEmpresa"
                         .Where.Tipo_cfg.Value = 11
                         .Query.Load()
-                        If Config.RowCount > 1 Then
+                        If Config.RowCount > 0 Then
                             identificadorEmpresaObraDestino = .Valor_cfg
                         End If
                     End With
