@@ -555,7 +555,8 @@ Partial Public Class GerObras
         Try
             Dim control As New ControleValorLimitePlanejado
             ' SUM() OVER() repeats the total of the matching control rows on every row, so each
-            ' row carries the whole limit. The CROSS APPLY drops the site when it has no such
+            ' row carries the whole limit, and TOP 1 keeps one such row so the cost rows are not
+            ' repeated once per control row. The CROSS APPLY drops the site when it has no such
             ' control row, and the outer WHERE returns no row when cost does not exceed the limit.
             ' Both cases end in 0 below. Single quotes in the site code are doubled, and the
             ' company goes in as a number.
@@ -566,7 +567,7 @@ Partial Public Class GerObras
                                    ISNULL(SUM(CustoTotalOriginal), 0) CustoTotalOriginal, 
                                    ISNULL(valorLmite.ValorLimite_cvlp, 0) valorLmite
 	                        FROM   VwCalculoCusto
-	                        CROSS APPLY (SELECT SUM(ValorLimite_cvlp) OVER() ValorLimite_cvlp,
+	                        CROSS APPLY (SELECT TOP 1 SUM(ValorLimite_cvlp) OVER() ValorLimite_cvlp,
 					                            TipoControle_cvlp,
 					                            Status_cvlp,
 					                            Num_cvlp
