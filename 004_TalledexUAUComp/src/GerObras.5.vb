@@ -109,7 +109,7 @@ Partial Public Class GerObras
             ' A site that is not found returns an empty string.
             If obra.DefaultView.RecordCount > 0 Then
                 If blnEnderecoCobranca Then
-                    strFone = MetodosGerais.ValidaTextoSomenteNumeros(obra.FoneEntr_obr)
+                    strFone = MetodosGerais.ValidaTextoSomenteNumeros(obra.Fone_obr)
                     strFax = MetodosGerais.ValidaTextoSomenteNumeros(obra.Fax_obr)
                     tituloMontado = If(Not IsDBNull(obra.Ender_obr), If(Len(obra.Ender_obr) <> 0, obra.Ender_obr & vbCrLf, ""), "") &
                                          If(Not IsDBNull(obra.Setor_obr), If(Len(obra.Setor_obr) <> 0, obra.Setor_obr & ", ", ""), "") &
