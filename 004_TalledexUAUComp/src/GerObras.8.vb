@@ -98,10 +98,10 @@ Partial Public Class GerObras
                     strValores = strValores & ", " & Valores(7)
 
                     strCampos = strCampos & " , Conta_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(8) & ""), "NULL", bar & Valores(8).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(8)), "NULL", bar & Valores(8).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , User_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(9) & ""), "NULL", bar & Valores(9).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(9)), "NULL", bar & Valores(9).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , DataProc_Pag"
                     If String.IsNullOrEmpty(Valores(10).ToString()) Then
@@ -139,22 +139,22 @@ Partial Public Class GerObras
                     strValores = strValores & ", " & MetodosGerais.Dbl(Valores(18))
 
                     strCampos = strCampos & " , UsrConfDt_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(19) & ""), "NULL", bar & Valores(19).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(19)), "NULL", bar & Valores(19).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , UsrConfVl_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(20) & ""), "NULL", bar & Valores(20).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(20)), "NULL", bar & Valores(20).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , UsrConfQdade_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(21) & ""), "NULL", bar & Valores(21).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(21)), "NULL", bar & Valores(21).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , ConfProc_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(22) & ""), "NULL", bar & Valores(22).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(22)), "NULL", bar & Valores(22).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , TipoChq_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(23) & ""), "NULL", bar & Valores(23).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(23)), "NULL", bar & Valores(23).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , ChqNome_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(24) & ""), "NULL", bar & Valores(24).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(24)), "NULL", bar & Valores(24).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , AcrescParc_Pag"
                     strValores = strValores & ", " & Str(MetodosGerais.Dbl(Valores(25)))
@@ -163,10 +163,10 @@ Partial Public Class GerObras
                     strValores = strValores & ", " & Str(MetodosGerais.Dbl(Valores(26)))
 
                     strCampos = strCampos & " , IntExt_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(27) & ""), "NULL", bar & Valores(27).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(27)), "NULL", bar & Valores(27).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , ObrFiscal_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(28) & ""), "NULL", bar & Valores(28).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(28)), "NULL", bar & Valores(28).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , DataConfDt_Pag"
                     If String.IsNullOrEmpty(Valores(29).ToString()) Then
@@ -203,7 +203,7 @@ Partial Public Class GerObras
                     End If
 
                     strCampos = strCampos & " , NumFiscal_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(35) & ""), "NULL", bar & Valores(35).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(35)), "NULL", bar & Valores(35).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , NumCot_Pag"
                     strValores = strValores & ", " & MetodosGerais.Dbl(Valores(36))
@@ -258,7 +258,7 @@ Partial Public Class GerObras
                     strValores = strValores & ", " & If(Trim(Valores(51) & "") = "", "NULL", bar & Valores(51).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , TipoPagParc_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(52) & ""), "NULL", bar & Valores(52).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(52)), "NULL", bar & Valores(52).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , StatusBoleto_Pag"
                     strValores = strValores & ", " & MetodosGerais.Dbl(Valores(53))
@@ -270,7 +270,7 @@ Partial Public Class GerObras
                     strValores = strValores & ", " & If(Trim(Valores(55) & "") = "", "NULL", bar & Valores(55).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , ConvenioConta_Pag"
-                    strValores = strValores & ", " & If(IsDBNull(Valores(56) & ""), "NULL", bar & Valores(56).ToString.Replace(bar, bar & bar) & bar)
+                    strValores = strValores & ", " & If(IsDBNull(Valores(56)), "NULL", bar & Valores(56).ToString.Replace(bar, bar & bar) & bar)
 
                     strCampos = strCampos & " , DataPag_pag"
                     If String.IsNullOrEmpty(Valores(57).ToString()) Then
@@ -330,7 +330,7 @@ Partial Public Class GerObras
 
             Return strInsert
         Catch ex As Exception
-            Return String.Empty
+            Throw
         End Try
     End Function
 
