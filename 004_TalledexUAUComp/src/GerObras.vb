@@ -16,6 +16,7 @@ Partial Public Class GerObras
         Try
             Dim Rep As New Repositorio.Obras
             Rep.Insert(Info)
+            Return True
         Catch ex As Exception
             Throw
         End Try
@@ -28,6 +29,7 @@ Partial Public Class GerObras
         Try
             Dim Rep As New Repositorio.Obras
             Rep.Alter(Info)
+            Return True
         Catch ex As Exception
             Throw
         End Try
@@ -39,6 +41,7 @@ Partial Public Class GerObras
         Try
             Dim Rep As New Repositorio.Obras
             Rep.Delete(Cod_obr, Empresa_obr)
+            Return True
         Catch ex As Exception
             Throw
         End Try
