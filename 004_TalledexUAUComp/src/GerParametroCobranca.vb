@@ -341,11 +341,11 @@ Public Class GerParametroCobranca
 
             ' An existing row for the company decides between update and insert.
             If _oParamCob.LoadSqlRecordset(_strSql.ToString).RecordCount > 0 Then
-                _strSql.AppendLine("UPDATE EmpresaCertificado")
+                _strSql.Clear().AppendLine("UPDATE EmpresaCertificado")
                 _strSql.AppendLine(String.Format("SET CertificadoBase64_ec = '{0}'", _certificadoBase64))
                 _strSql.AppendLine(String.Format("WHERE Empresa_ec = {0}", numEmpresa))
             Else
-                _strSql.AppendLine("INSERT INTO EmpresaCertificado")
+                _strSql.Clear().AppendLine("INSERT INTO EmpresaCertificado")
                 ' No column list is given, so the values must follow the table's column order:
                 ' company first, then the certificate.
                 _strSql.AppendLine(String.Format("VALUES ({0}, '{1}')", numEmpresa, _certificadoBase64))
