@@ -163,12 +163,13 @@ Public Class GerParcela_cot
                 Inst.Where.CodForn_parc.Value = intForn
             End If
             If intCondPagto <> -1 Then
-                ' Only payment condition, instalment and delivery take the caller's comparison
-                ' operator. Supplier and quotation are set without one.
+                ' Payment condition, quotation, instalment and delivery take the caller's
+                ' comparison operator. Supplier is set without one.
                 Inst.Where.CondPag_parc.Operator = SinalCondPagto
                 Inst.Where.CondPag_parc.Value = intCondPagto
             End If
             If intNumCot <> -1 Then
+                Inst.Where.NumCot_parc.Operator = SinalNumCot
                 Inst.Where.NumCot_parc.Value = intNumCot
             End If
             If intParcela <> -1 Then
@@ -282,8 +283,8 @@ Public Class GerParcela_cot
                 ' is one per instalment number and due date within the same company, quotation,
                 ' condition and supplier.
                 .Append("    COUNT(*) OVER( ")
-                .Append("        PARTITION BY Empresa_Sim, ")
-                .Append("        Cotacao_Sim, ")
+                .Append("        PARTITION BY Empresa_Sml, ")
+                .Append("        NumCot_sml, ")
                 .Append("        Condicao_sim, ")
                 .Append("        CodForn_Sim ")
                 .Append("    ), ")
@@ -364,9 +365,8 @@ Public Class GerParcela_cot
     Public Function RetornarDadosParcelaAGerar(parcelasOrigem As Object, entrega As Integer) As List(Of DadosProcessoAGerarPorEntregaEParcela)
         Dim instParcCotConf As New ParcCotConf
         Dim instgerSimula As New GerSimulacao
-        ' The notes are set once, outside the loop, and are not reset per row. When a row's lookup
-        ' finds nothing, that row keeps the notes of the previous matching row, or stays empty if
-        ' no earlier row had any.
+        ' The notes are declared once, outside the loop, and are reset for each row. When a row's
+        ' lookup finds nothing, that row's notes stay empty.
         Dim obsPgto As String = ""
         Dim obsEntrega As String = ""
         Try
@@ -383,6 +383,8 @@ Public Class GerParcela_cot
                                                                                        CInt(parcelasOrigem(itemPrcela, 16)),
                                                                                        CInt(parcelasOrigem(itemPrcela, 50)),
                                                                                        CInt(parcelasOrigem(itemPrcela, 49)))
+                    obsPgto = ""
+                    obsEntrega = ""
                     ' When the settings lookup finds rows, only the first row's notes are used.
                     If instParcCotConf.RowCount > 0 Then
                         obsPgto = instParcCotConf.GetColumn(ParcCotConf.ColumnNames.ObsPgto_cfc)
