@@ -59,13 +59,13 @@ Public Class GerParcelas
     Dim TemParcelaNaoConciliada As Boolean
 
     Try
-      ' MIN over the '1'/'0' flags is '1' only when every payment row of the sale lacks a bank
-      ' statement entry; a single reconciled row makes it '0'. With no matching rows MIN yields
-      ' NULL.
-      objQuery.Append(" SELECT MIN(CASE WHEN Extrato.Data_doc IS NULL")
+      ' MAX over the '1'/'0' flags is '1' when any payment row of the sale lacks a bank
+      ' statement entry, and '0' when every row is reconciled. With no matching rows COALESCE
+      ' yields '0'.
+      objQuery.Append(" SELECT COALESCE(MAX(CASE WHEN Extrato.Data_doc IS NULL")
       objQuery.Append(" 			  THEN '1'")
       objQuery.Append(" 			  ELSE '0'")
-      objQuery.Append(" 			  END) AS Conciliado")
+      objQuery.Append(" 			  END),'0') AS Conciliado")
       objQuery.Append(" FROM RecebePgtoDiv")
       objQuery.Append(" INNER JOIN RecebePgto")
       objQuery.Append(" 	ON RecebePgtoDiv.Empresa_Rpd = RecebePgto.Empresa_rpg")
