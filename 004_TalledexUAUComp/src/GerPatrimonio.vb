@@ -190,12 +190,13 @@ Public Class GerPatrimonio
 
         Try
 
-            ' This filter is by company, work and process, not by asset number, so monthly rows of
-            ' every asset in that process are removed.
+            ' This filter is by company, work, process and asset number, so only the monthly rows
+            ' of this asset are removed.
             sql.Append(" DELETE FROM DepreciacaoMes ")
             sql.Append(" WHERE Empresa_DepMes = " & CStr(empresa))
             sql.Append("   AND Obra_DepMes = '" & Replace(obra, "'", "''") & "'")
             sql.Append("   AND NumProc_DepMes = " & processo)
+            sql.Append("   AND NumPat_DepMes = " & numPatrimonio)
 
             sqlProvider.ExecuteSql(sql.ToString)
 
