@@ -292,8 +292,8 @@ Partial Public Class GerPedidos
                 .Query.Load()
             End With
 
-            ' Returns the highest Num_jp, or 0 when the query yields no rows.
-            If ObjJusPadrao.RowCount > 0 Then
+            ' Returns the highest Num_jp, or 0 when the query yields no rows or no maximum.
+            If ObjJusPadrao.RowCount > 0 AndAlso Not IsDBNull(ObjJusPadrao.GetColumn("NumJusPadrao")) Then
                 Return ObjJusPadrao.GetColumn("NumJusPadrao")
             Else
                 Return 0
