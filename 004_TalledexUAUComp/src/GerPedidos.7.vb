@@ -169,16 +169,16 @@ Partial Public Class GerPedidos
                             ' Reset for each entry so one field's invalid addresses do not carry
                             ' into the next field.
                             temErro = False
+                            strMsg = "E-mail destinátario(s) cópia oculta inválido(s)!" & vbNewLine & _
+                                   "E-mail(s): " & vbNewLine
                             For inti = 0 To UBound(arrEmail)
-                                strMsg = "E-mail destinátario(s) cópia oculta inválido(s)!" & vbNewLine & _
-                                       "E-mail(s): " & vbNewLine
                                 resultadoValidacaoEmail = dadosEmailUAU.ValidaEmail(arrEmail(inti).Trim())
 
                                 If resultadoValidacaoEmail.Sucesso Then
                                     Mensagem.AddCopiaOculta(arrEmail(inti).Trim())
                                     listaDeEmailsNaoEnviada = listaDeEmailsNaoEnviada & Trim(arrEmail(inti)) & vbNewLine
                                 Else
-                                    strMsg = strMsg & strMsg & resultadoValidacaoEmail.Mensagem
+                                    strMsg = strMsg & resultadoValidacaoEmail.Mensagem & vbNewLine
                                     temErro = True
                                 End If
                             Next inti
@@ -230,16 +230,16 @@ Partial Public Class GerPedidos
                         'Else If tem mais de um email no campo
                     ElseIf arrEmail.Count > 1 Then
                         temErro = False
+                        strMsg = "E-mail destinátario(s) inválido(s)!" & vbNewLine & _
+                               "E-mail(s): " & vbNewLine
                         For inti = 0 To UBound(arrEmail)
-                            strMsg = "E-mail destinátario(s) inválido(s)!" & vbNewLine & _
-                                   "E-mail(s): " & vbNewLine
                             resultadoValidacaoEmail = dadosEmailUAU.ValidaEmail(arrEmail(inti).Trim())
 
                             If resultadoValidacaoEmail.Sucesso Then
                                 Mensagem.AddDestinatario(arrEmail(inti))
                                 listaDeEmailsNaoEnviada = listaDeEmailsNaoEnviada & Trim(arrEmail(inti)) & vbNewLine
                             Else
-                                strMsg = strMsg & strMsg & resultadoValidacaoEmail.Mensagem
+                                strMsg = strMsg & resultadoValidacaoEmail.Mensagem & vbNewLine
                                 temErro = True
                             End If
                         Next inti
