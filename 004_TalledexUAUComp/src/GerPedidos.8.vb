@@ -479,7 +479,7 @@ Partial Public Class GerPedidos
             If filtro <> "" Then
                 ' Prefix match on either the code or the description. Apostrophes are doubled
                 ' as in the branches above.
-                Mensagem.AppendFormat(String.Format("WHERE TabComp.Cod_comp LIKE '{0}%' OR TabComp.Descr_comp LIKE '{1}%'", Replace(filtro, "'", "''"), Replace(filtro, "'", "''")))
+                Mensagem.Append(String.Format("WHERE TabComp.Cod_comp LIKE '{0}%' OR TabComp.Descr_comp LIKE '{1}%'", Replace(filtro, "'", "''"), Replace(filtro, "'", "''")))
             End If
 
             ' The leading digit in each Origem text makes the last key sort as composition,
