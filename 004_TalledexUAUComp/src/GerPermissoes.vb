@@ -926,7 +926,7 @@ Public Class GerPermissoes
                              " ((" &
                              scriptBDBaseConexao & nomeTabela & "." & campoProcPagto & " <> 18 AND " &
                              scriptBDBaseConexao & nomeTabela & "." & campoProcPagto & " <> 6 AND " &
-                             nomeTabela & "." & campoProcPagto & " <> 29)"
+                             scriptBDBaseConexao & nomeTabela & "." & campoProcPagto & " <> 29)"
 
                 filtroPermissao = filtroPermissao & " OR " & scriptBDBaseConexao & nomeTabela & "." & campoProcPagto & " IS NULL) "
             End If
@@ -1012,6 +1012,8 @@ Public Class GerPermissoes
                 End If
 
             Next
+
+            If i < 0 Then Return CType(intPermissao, EnumPermissaoUAU)
 
             Return CType(arrayPotencias(i), EnumPermissaoUAU)
 
