@@ -98,7 +98,7 @@ Partial Public Class GerPersonalizacoes
                     End If
 
                     ' The owner code must be nonzero and numeric.
-                    If rsImpDepositario.Fields("CodPesUnp_Und").Value = 0 Or Not (IsNumeric(rsImpDepositario.Fields("CodPesUnp_Und").Value)) Then
+                    If Not (IsNumeric(rsImpDepositario.Fields("CodPesUnp_Und").Value)) OrElse rsImpDepositario.Fields("CodPesUnp_Und").Value = 0 Then
                         If strMsgErro(2) = "" Then
                             strMsgErro(2) = "O código do proprietário deve ser númerico e maior que zero para seguintes personalizações:" & vbCrLf
                         End If
@@ -184,7 +184,7 @@ Partial Public Class GerPersonalizacoes
                             strMsgErro(7) = "O percentual do depositário das seguintes unidades não foi informado ou está maior que 100%:" & vbCrLf
                         End If
                         strMsgErro(7) = strMsgErro(7) & "Empresa: " & CStr(Empresa) & " Produto: " & CStr(Produto) & " Personalização: " & rsImpDepositario.Fields("NumPer_und").Value & vbCrLf
-                    ElseIf Not IsNumeric(Trim(rsImpDepositario.Fields("PorcDeposito_Und").Value)) Or Double.Parse(rsImpDepositario.Fields("PorcDeposito_Und").Value) <= 0 Or Double.Parse(rsImpDepositario.Fields("PorcDeposito_Und").Value) > 100 Then
+                    ElseIf Not IsNumeric(Trim(rsImpDepositario.Fields("PorcDeposito_Und").Value)) OrElse Double.Parse(rsImpDepositario.Fields("PorcDeposito_Und").Value) <= 0 OrElse Double.Parse(rsImpDepositario.Fields("PorcDeposito_Und").Value) > 100 Then
                         If strMsgErro(7) = "" Then
                             strMsgErro(7) = "O percentual do depositário das seguintes unidades não foi informado ou está maior que 100%:" & vbCrLf
                         End If
@@ -199,7 +199,7 @@ Partial Public Class GerPersonalizacoes
                         End If
                         strMsgErro(8) = strMsgErro(8) & "Empresa: " & CStr(Empresa) & " Produto: " & CStr(Produto) & " Personalização: " & rsImpDepositario.Fields("NumPer_und").Value & vbCrLf
 
-                    ElseIf Not IsNumeric(Trim(rsImpDepositario.Fields("TipoRepasse_und").Value)) Or Double.Parse(rsImpDepositario.Fields("TipoRepasse_und").Value) > 2 Or Double.Parse(rsImpDepositario.Fields("TipoRepasse_und").Value) < 0 Then
+                    ElseIf Not IsNumeric(Trim(rsImpDepositario.Fields("TipoRepasse_und").Value)) OrElse Double.Parse(rsImpDepositario.Fields("TipoRepasse_und").Value) > 2 OrElse Double.Parse(rsImpDepositario.Fields("TipoRepasse_und").Value) < 0 Then
                         If strMsgErro(8) = "" Then
                             strMsgErro(8) = "O valor informado para tipo de repasse para as seguintes personalizações é inválido, só são aceitos os valores 0(o cliente irá buscar o dinheiro),1(será realizado o depósito em cheque) ou 2(será realizado repasse bancário.):" & vbCrLf
                         End If
