@@ -36,6 +36,7 @@ Partial Public Class GerPersonalizacoes
                 ' message.
                 If .RecordCount > 0 Then .MoveFirst()
                 While Not .EOF
+                    oUnidadePerInfo = New UnidadePerInfo
                     ' Double.Parse accepts decimal text such as "12.0" and follows the current
                     ' culture. CInt then rounds halves to even, so 2.5 becomes 2.
                     oUnidadePer = Me.ConsultarUnidadePerPorChave(Empresa, Produto, CInt(Double.Parse(.Fields("NumPer_udt").Value)))
@@ -84,6 +85,9 @@ Partial Public Class GerPersonalizacoes
                         .SetColumnNull(.ColumnNames.PorcentCRD_udt)
                         .SetColumnNull(.ColumnNames.TipoUnidMultipropriedade_udt)
                         .SetColumnNull(.ColumnNames.NumUnidFisica_udt)
+                        .SetColumnNull(.ColumnNames.ComplEnd_udt)
+                        .SetColumnNull(.ColumnNames.NumBrrLogBrr_udt)
+                        .SetColumnNull(.ColumnNames.NumLogrLogBrr_udt)
 
 
                         ' Empresa_udt is a Short, so company codes above 32767 overflow here.
@@ -138,7 +142,7 @@ Partial Public Class GerPersonalizacoes
                         ' Shopping-centre fields and prices are read only for contract type 5. All
                         ' other types take just the useful built area.
                         If TipoContratoVlr = 5 Then
-                            If CDbl(Trim(CStr(rsDetalheImovel.Fields("TipoUnidShop_udt").Value & ""))) > -1 Then .TipoUnidShop_udt = CByte(Double.Parse(rsDetalheImovel.Fields("TipoUnidShop_udt").Value))
+                            If Trim(CStr(rsDetalheImovel.Fields("TipoUnidShop_udt").Value & "")) <> "" AndAlso CDbl(Trim(CStr(rsDetalheImovel.Fields("TipoUnidShop_udt").Value & ""))) > -1 Then .TipoUnidShop_udt = CByte(Double.Parse(rsDetalheImovel.Fields("TipoUnidShop_udt").Value))
                             If Not IsDBNull(rsDetalheImovel.Fields("NumLojaShop_udt").Value) Then .NumLojaShop_udt = oGerPersonalizacoesSereCom.ValidaDescricao(rsDetalheImovel.Fields("NumLojaShop_udt").Value)
                             If Not IsDBNull(rsDetalheImovel.Fields("FrenteShop_udt").Value) Then .FrenteShop_udt = Math.Round(CDbl(Double.Parse(rsDetalheImovel.Fields("FrenteShop_udt").Value)), 2)
                             If Not IsDBNull(rsDetalheImovel.Fields("LarguraShop_udt").Value) Then .LarguraShop_udt = Math.Round(CDbl(Double.Parse(rsDetalheImovel.Fields("LarguraShop_udt").Value)), 2)
