@@ -511,7 +511,7 @@ Partial Public Class GerPersonalizacoes
         Catch ex As Exception
             ' Any exception undoes the detail write and the price update together. Throw
             ' without an argument rethrows the original exception with its stack intact.
-            trans.RollbackTransaction()
+            If trans IsNot Nothing Then trans.RollbackTransaction()
             Throw
         End Try
     End Function
