@@ -223,12 +223,12 @@ Partial Public Class GerPersonalizacoes
             strSql.AppendLine("  LEFT JOIN ( SELECT Empresa_rsv, NumProd_rsv, NumPer_rsv, status_rsv FROM Reserva WHERE Status_rsv in (1,4,5)) AS tabReserva ")
             strSql.AppendLine("  ON UnidadePer.Empresa_unid = tabReserva.Empresa_rsv AND UnidadePer.Prod_unid = tabReserva.NumProd_rsv AND UnidadePer.NumPer_unid = tabReserva.NumPer_rsv ")
             ' Inner query keeps only units at status 2 whose join to an active reservation found
-            ' nothing. The outer join brings back Login_rsv from any Reserva row for the unit,
-            ' whatever its status.
+            ' nothing. The outer apply brings back a single Login_rsv from the unit's Reserva rows,
+            ' whatever their status.
             strSql.AppendLine("  WHERE Vendido_unid = 2 ")
             strSql.AppendLine(" AND tabReserva.NumPer_rsv IS NULL ")
             strSql.AppendLine(" ) AS Tab ")
-            strSql.AppendLine(" LEFT JOIN Reserva ON reserva.Empresa_rsv = Tab.Empresa_unid AND reserva.NumProd_rsv = Tab.Prod_unid AND reserva.NumPer_rsv = Tab.NumPer_unid ")
+            strSql.AppendLine(" OUTER APPLY ( SELECT MAX(Login_rsv) AS Login_rsv FROM Reserva WHERE Reserva.Empresa_rsv = Tab.Empresa_unid AND Reserva.NumProd_rsv = Tab.Prod_unid AND Reserva.NumPer_rsv = Tab.NumPer_unid ) AS reserva ")
 
             Rst = oUnidade.LoadSqlRecordset(strSql.ToString(), , CommandTypeEnum.adCmdText)
             ' Key, origin, event and object are set once and shared by every event this call
@@ -281,7 +281,7 @@ Partial Public Class GerPersonalizacoes
             strSql.AppendLine("  WHERE Vendido_unid = 0 ")
             strSql.AppendLine("AND tabReserva.NumPer_rsv IS NOT NULL ")
             strSql.AppendLine(") AS Tab ")
-            strSql.AppendLine("LEFT JOIN Reserva ON reserva.Empresa_rsv = Tab.Empresa_unid AND reserva.NumProd_rsv = Tab.Prod_unid AND reserva.NumPer_rsv = Tab.NumPer_unid ")
+            strSql.AppendLine("OUTER APPLY ( SELECT TOP 1 Login_rsv FROM Reserva WHERE Reserva.Empresa_rsv = Tab.Empresa_unid AND Reserva.NumProd_rsv = Tab.Prod_unid AND Reserva.NumPer_rsv = Tab.NumPer_unid ORDER BY CASE WHEN Reserva.Status_rsv IN (1,5) THEN 0 ELSE 1 END, Login_rsv ) AS reserva ")
 
             Rst = oUnidade.LoadSqlRecordset(strSql.ToString(), , CommandTypeEnum.adCmdText)
 
