@@ -298,10 +298,10 @@ WHERE  campos.Empresa_ucp = {2}
                     If usrPossuiRestricao Then
                         Dim grupo As String = String.Empty
                         ' When the user has a restriction, a matching row for this company,
-                        ' product, table and field makes the call return True, and the list of
-                        ' fields the user may change is then appended to the error text. The group
+                        ' product, table and field makes the call return True; without one, the
+                        ' list of fields the user may change is appended to the error text. The group
                         ' is looked up again for each unit because it is reset here on every pass.
-                        If Me.UsrPodeAlterarCampoProduto(usrLogin, unidade.Empresa_unid, unidade.Prod_unid, "UNIDADEPER", nomeCampo.ToUpper(), grupo) Then
+                        If Not Me.UsrPodeAlterarCampoProduto(usrLogin, unidade.Empresa_unid, unidade.Prod_unid, "UNIDADEPER", nomeCampo.ToUpper(), grupo) Then
                             mensErro.Append(RetornarMsgRestricaoCamposProdutoGeral(usrLogin, grupo))
                         End If
                     End If
