@@ -99,7 +99,13 @@ WHERE  PropostaVenda.Status_pven = 1
             strSql.Append("                            " & DataServidor.ToString("MM/dd/yyyy HH:mm:ss") & "') ")
             strSql.Append("                ) ")
             strSql.Append("            THEN " & 3)
-            strSql.Append("            ELSE " & 0)
+            ' A unit whose proposal expired goes back to reserved (2), not available, while it
+            ' still holds a reservation in status 1 or 5.
+            strSql.Append("            ELSE CASE WHEN EXISTS (SELECT 1 FROM Reserva")
+            strSql.Append("                WHERE Reserva.Empresa_rsv = " & repoUnidadePer.QuerySource & ".Empresa_unid")
+            strSql.Append("                    AND Reserva.NumProd_rsv = " & repoUnidadePer.QuerySource & ".Prod_unid")
+            strSql.Append("                    AND Reserva.NumPer_rsv = " & repoUnidadePer.QuerySource & ".NumPer_unid")
+            strSql.Append("                    AND Reserva.Status_rsv IN (1, 5)) THEN " & 2 & " ELSE " & 0 & " END")
             strSql.Append("        END AS NovoStatus ")
             strSql.Append("    FROM " & repoUnidadePer.QuerySource)
             strSql.Append("    INNER JOIN " & repoPropostaItens.QuerySource)
