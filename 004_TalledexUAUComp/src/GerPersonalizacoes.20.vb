@@ -52,7 +52,7 @@ Partial Public Class GerPersonalizacoes
 
                 unidadesSelecionadas = unidadeSelecionada.GetToList(Of UnidadeDetalheInfo)()
 
-                If unidadeExistente.RowCount > 0 Then
+                If unidadeExistente.RowCount > 0 AndAlso unidadeExistente.GetToList(Of UnidadeDetalheInfo)().Any(Function(unid) unid.Prod_udt = produtoSelecionado) Then
 
                     unidadesExistentes = unidadeExistente.GetToList(Of UnidadeDetalheInfo)()
 
