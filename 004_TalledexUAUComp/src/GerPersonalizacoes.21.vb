@@ -132,7 +132,7 @@ Partial Public Class GerPersonalizacoes
             End If
             If (quantidade > 0) Then
                 ' A minimum: units with at least this quantity are returned.
-                builder.AppendLine($"   AND Qtde_unid >= {quantidade}")
+                builder.AppendLine($"   AND Qtde_unid >= {quantidade.ToString(System.Globalization.CultureInfo.InvariantCulture)}")
             End If
 
             Return bsdUnidadeDetalhe.LoadSqlRecordset(sql.ToString)
