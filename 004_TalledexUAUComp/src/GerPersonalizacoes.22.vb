@@ -47,6 +47,7 @@ Partial Public Class GerPersonalizacoes
             End If
 
 
+            rsPersonalizacoes.MoveFirst()
             For contador = 0 To rsPersonalizacoes.RecordCount - 1
                 ' A row matches a unit by work, product and personalization numbers. A row with no match in
                 ' listaPer skips the sale-status permission checks.
@@ -94,7 +95,9 @@ Partial Public Class GerPersonalizacoes
                     End If
                 End If
 
+                rsPersonalizacoes.MoveNext()
             Next
+            rsPersonalizacoes.MoveFirst()
 
             For contador = 0 To rsPersonalizacoes.Fields.Count - 1
                 ' Names are lowercased, so "Codigo_UNID" becomes "codigo_unid" and the comparisons
