@@ -207,7 +207,7 @@ Partial Public Class GerPersonalizacoes
                 Next
             End If
 
-            If listaPer.Where(Function(p) Not p.IsColumnNull("FracaoIdeal_unid")).Sum(Function(p) p.FracaoIdealDecimal_unid) > 100 Or listaPer.Where(Function(p) Not p.IsColumnNull("FracaoIdealDecimal_unid")).Sum(Function(p) p.FracaoIdealDecimal_unid) > 1 Then
+            If listaPer.Where(Function(p) Not p.IsColumnNull("FracaoIdeal_unid")).Sum(Function(p) CDec(p.FracaoIdeal_unid)) > 100 Or listaPer.Where(Function(p) Not p.IsColumnNull("FracaoIdealDecimal_unid")).Sum(Function(p) p.FracaoIdealDecimal_unid) > 1 Then
                 mensagemExcecaoEntidade.AppendLine($"- O valor da fração ideal não pode ultrapassar 100% para as personalizações de um Produto.")
             End If
 
