@@ -44,7 +44,9 @@ Partial Public Class GerPersonalizacoes
         "C41_unid", "C42_unid", "C43_unid", "C44_unid", "C45_unid"}
 
             ' Starts from the first row, whatever cursor position the caller left.
-            rsPersonalizacoes.MoveFirst()
+            If Not (rsPersonalizacoes.BOF And rsPersonalizacoes.EOF) Then
+                rsPersonalizacoes.MoveFirst()
+            End If
 
             While Not rsPersonalizacoes.EOF()
                 meuComplemento = ""
@@ -107,12 +109,14 @@ Partial Public Class GerPersonalizacoes
                                     ' The formatted date is appended without quotes, so
                                     ' FormatarDataBD must return a complete SQL date literal.
                                     ' If the new value does not parse, no SET clause is added,
-                                    ' but the note below is still recorded.
+                                    ' and no note is recorded either.
                                     vlrNovoCampo = MetodosGerais.FormatarDataBD(strData, False)
                                     strSqlUpdate.AppendLine($" , {strCampo} = {vlrNovoCampo}")
                                     ' After the SQL is built, the note value is switched back
                                     ' to dd/MM/yyyy for display.
                                     vlrNovoCampo = strData.ToString("dd/MM/yyyy")
+                                Else
+                                    Continue For
                                 End If
 
                             Else
@@ -147,8 +151,13 @@ Partial Public Class GerPersonalizacoes
 
                 ' This is one note per row, keyed by NumPer, and it is an empty string when
                 ' nothing changed. A NumPer repeated in the recordset, or already present in
-                ' dicComentario, makes Add throw ArgumentException.
-                dicComentario.Add(CInt(rsPersonalizacoes.Fields("NumPer_unid").Value), meuComplemento)
+                ' dicComentario, has its note appended to the existing one.
+                Dim numPerComentario As Integer = CInt(rsPersonalizacoes.Fields("NumPer_unid").Value)
+                If dicComentario.ContainsKey(numPerComentario) Then
+                    dicComentario(numPerComentario) = String.Concat(dicComentario(numPerComentario), meuComplemento)
+                Else
+                    dicComentario.Add(numPerComentario, meuComplemento)
+                End If
 
                 rsPersonalizacoes.MoveNext()
 
@@ -223,8 +232,11 @@ Partial Public Class GerPersonalizacoes
 
             End If
         Else
-            vlrCampo = (From x In rsPersonalizacoes.Fields
-                       Where x.Name = campo).FirstOrDefault?.Value
+            Dim fldCampo = (From x In rsPersonalizacoes.Fields
+                       Where x.Name = campo OrElse x.Name.Substring(x.Name.IndexOf("|"c) + 1).Trim = campo).FirstOrDefault
+            If fldCampo IsNot Nothing AndAlso Not IsDBNull(fldCampo.Value) Then
+                vlrCampo = fldCampo.Value
+            End If
 
         End If
 
@@ -235,7 +247,7 @@ Partial Public Class GerPersonalizacoes
     ''' <summary>
     ''' Returns Nothing when the column is null on the item. Fractions and quantity are
     ''' normalized to the same text form ObterValorNovo uses; a nonpositive fraction becomes
-    ''' "0".
+    ''' an empty string.
     ''' </summary>
     Private Function ObterValorAtualDoCampo(ByVal campo As String, ByVal itemListaAtual As Object) As Object
 
@@ -248,7 +260,7 @@ Partial Public Class GerPersonalizacoes
                     strFracao = Double.Parse(vlrAtualCampo)
                     vlrAtualCampo = strFracao.ToString(If(campo = "FracaoIdealDecimal_unid", "0.###############", "0.#############"))
                 Else
-                    vlrAtualCampo = "0"
+                    vlrAtualCampo = ""
                 End If
             End If
 
