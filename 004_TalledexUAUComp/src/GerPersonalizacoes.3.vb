@@ -171,7 +171,7 @@ Partial Public Class GerPersonalizacoes
             'Prepara a instrução SQL
             Sql.Append(" UPDATE " & UnidadePer.QuerySource)
             Sql.Append(" SET Vendido_unid = " & CStr(EnumNovoStatus))
-            If blnExcluiPreco Then
+            If blnExcluiPreco AndAlso AntigoStatus <> EnumStatusUnidade.Dacao Then
                 Sql.Append(", ValPreco_unid = 0 ")
                 Sql.Append(", Codigo_Unid = NULL ")
             End If
