@@ -269,7 +269,9 @@ Partial Public Class GerPersonalizacoes
             Return Resultado
 
         Catch ex As Exception
-            ObterRegistro.RollbackTransaction()
+            If ObterRegistro IsNot Nothing Then
+                ObterRegistro.RollbackTransaction()
+            End If
             ' Throw without an argument keeps the original stack trace for the caller.
             Throw
         End Try
