@@ -130,11 +130,11 @@ Partial Public Class GerPersonalizacoes
 
                 'Verifica se foi informado um range de personalizações.
                 If numPersonIni > 0 Or numPersonFim > 0 Then
-                    ' A BETWEEN range needs both ends, with the end above the start. Any other
-                    ' pair that has a start falls to the open ">=" branch, so ini 10 with fim 5 or
-                    ' fim 10 returns every unit from 10 up. An end alone gives "<=". Values of
+                    ' A BETWEEN range needs both ends, with the end not below the start. Any other
+                    ' pair that has a start falls to the open ">=" branch, so ini 10 with fim 5
+                    ' returns every unit from 10 up. An end alone gives "<=". Values of
                     ' zero or less count as not given.
-                    If numPersonIni > 0 And numPersonFim > numPersonIni Then
+                    If numPersonIni > 0 And numPersonFim >= numPersonIni Then
                         'Verifica se foi informado um início e um fim. Caso sim, realiza busca por between.
                         .AppendLine(String.Format("   AND UnidadePer.NumPer_unid BETWEEN {0} AND {1}", numPersonIni, numPersonFim))
                     ElseIf numPersonIni > 0 Then
