@@ -176,7 +176,7 @@ Partial Public Class GerPersonalizacoes
                 If NumPersonalizacao <> 0 Then
                     Consulta.Append(" AND (NumPer_unid = " & NumPersonalizacao & ")")
                 ElseIf Not String.IsNullOrEmpty(StatusPerson) Then
-                    Consulta.Append(" AND (Vendido_unid in (" & StatusPerson & "))")
+                    Consulta.Append(" AND (Vendido_unid in (" & String.Join(",", Array.ConvertAll(StatusPerson.Split(","c), Function(s) CInt(s).ToString())) & "))")
                 End If
 
                 If Not IsNothing(TipoContrato) Then
