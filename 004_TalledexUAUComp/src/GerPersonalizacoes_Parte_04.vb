@@ -419,6 +419,7 @@ Partial Public Class GerPersonalizacoes
             dadosHistoricoStatus.Num_hst = RetornaNumeroHistoricoStatusPersonalizacao(dadosHistoricoStatus.Empresa_hst, dadosHistoricoStatus.NumProd_hst, dadosHistoricoStatus.NumPer_hst)
 
             dadosTabelaHistoricoStatus.Insert(dadosHistoricoStatus)
+            Return True
         Catch ex As Exception
             Throw
         End Try
