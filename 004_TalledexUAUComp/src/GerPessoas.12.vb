@@ -114,13 +114,21 @@ Partial Public Class GerPessoas
                 If objPessoas.RowCount = 0 Then
                     ' Inserting needs the Inclusao permission on GECLI, while updating needs
                     ' Alteracao.
-                    If objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", EnumPermissaoUAU.Inclusao).TemPermissao Then
+                    retorno = objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", EnumPermissaoUAU.Inclusao)
+                    If retorno.TemPermissao Then
                         InserirPessoasRNE(oPesRNE)
+                    Else
+                        ResultadoInserir.AddMensagem(retorno.MensValidacao)
+                        ResultadoInserir.Sucesso = False
                     End If
                 End If
                 If objPessoas.RowCount > 0 Then
-                    If objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", EnumPermissaoUAU.Alteracao).TemPermissao Then
+                    retorno = objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", EnumPermissaoUAU.Alteracao)
+                    If retorno.TemPermissao Then
                         AlterarPessoasRNE(oPesRNE)
+                    Else
+                        ResultadoInserir.AddMensagem(retorno.MensValidacao)
+                        ResultadoInserir.Sucesso = False
                     End If
                 End If
             End If
