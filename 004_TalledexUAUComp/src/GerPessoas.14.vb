@@ -162,7 +162,7 @@ Partial Public Class GerPessoas
                 .Where.Email_pes.Operator = DAL.WhereParameter.Operand.DoesNotEqual
                 .Where.Email_pes.Value = DBNull.Value
                 .Where.Email_pes.Operator = DAL.WhereParameter.Operand.DoesNotEqual
-                .Where.Email_pes.Value = "''"
+                .Where.Email_pes.Value = String.Empty
 
                 .Query.AddOrderBy("Nome_pes", DAL.WhereParameter.Dir.ASC)
                 .Query.Load("AND")
