@@ -199,7 +199,7 @@ Partial Public Class GerPessoas
             End If
             ' limpar yields the same columns with no rows.
             If limpar Then
-                sql.AppendLine(" WHERE 0=1 ")
+                sql.AppendLine(If(codigoEmpresa > 0, "    AND 0=1 ", " WHERE 0=1 "))
             End If
 
             sql.AppendLine(" ORDER BY  TodasUnidades.Produto_Itv,Todasunidades.NumVend_Itv, TodasUnidades.CodPerson_Itv ")
