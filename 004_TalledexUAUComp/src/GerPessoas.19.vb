@@ -109,6 +109,7 @@ Partial Public Class GerPessoas
             strSQL.AppendLine("    WHEN 1 THEN 'o aluguel' ")
             strSQL.AppendLine("    WHEN 2 THEN 'o aluguel garantido' ")
             strSQL.AppendLine("    WHEN 3 THEN 'a transação financeira' ")
+            strSQL.AppendLine("    WHEN 4 THEN 'a revenda' ")
             strSQL.AppendLine("    ELSE 'o aluguel shopping' ")
             strSQL.AppendLine("    END +' de nº '+ CAST(Vendas.NumVend_vhist AS VARCHAR) AS Titulo, ")
             strSQL.AppendLine("    DataMnt_vhist  AS Periodo, ")
