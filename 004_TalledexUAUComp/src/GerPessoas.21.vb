@@ -181,6 +181,8 @@ Partial Public Class GerPessoas
 
             Dim rsSalarioFunc As New Repositorio.SalarioFunc()
             rsSalarioFunc.loadDefaultView(strSql)
+            ' A person with no income rows yet gets no row back: the first number is 1.
+            If rsSalarioFunc.DefaultView.EOF Then Return 1
 
             Dim numNovoSalF As Integer
 
@@ -196,7 +198,7 @@ Partial Public Class GerPessoas
             End If
 
         Catch ex As Exception
-            Return 1
+            Throw
         End Try
 
 
