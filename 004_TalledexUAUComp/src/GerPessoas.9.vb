@@ -195,7 +195,7 @@ Partial Public Class GerPessoas
 
                 If resultadoExecucao.Sucesso Then
                     'gravar deficiencia
-                    oDeficiencia = ConsultarPesFisDeficienciaCodigo(oPesFisInfo.Cod_pf).GetInfoData()
+                    oDeficiencia = repDeficiencias.GetInfoData()
 
                     Me.GravarPesFisDeficiencia(oDeficiencia)
                 End If
