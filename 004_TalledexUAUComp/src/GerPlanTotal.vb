@@ -1121,9 +1121,9 @@ Imports Talledex.UAU.Repositorio
 
                 .Where.Empresa_plt.Value = Empresa
                 .Where.Obra_plt.Value = obra
-                ' The quotes turn the list into several IN values. Example: "10|1,10|2" becomes
-                ' "10|1', '10|2".
-                Dim obras_prods = Replace(ContProd, ",", "', '")
+                ' The list goes in as given: each comma-separated pair becomes its own IN value.
+                ' Example: "10|1,10|2" gives "10|1" and "10|2".
+                Dim obras_prods = ContProd
 
                 ' The expression builds the same form from the row. Example: contract 10 and
                 ' product 2 give "10|2".
@@ -1161,8 +1161,7 @@ Imports Talledex.UAU.Repositorio
                 .Where.Serv_plt.Value = Servico
 
                 .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "ISNULL(TipoControle_plt, 0)", SqlDbType.Int, WhereParameter.Operand.Different, 0)
-                ' ContProd goes in as given here, without the quote insertion used in
-                ' PlanejamentoControlado.
+                ' ContProd goes in as given: each comma-separated pair becomes its own IN value.
                 .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "CAST(Contrato_plt AS VARCHAR(10)) + '|' + CAST(Prod_plt AS VARCHAR(10))", SqlDbType.Text, WhereParameter.Operand.IsIn, ContProd)
 
                 .Query.Load()
@@ -1444,10 +1443,11 @@ Imports Talledex.UAU.Repositorio
 
             'Não permitir inferior ao total mês a mês
             Dim somaQtdeDistribuidaEstrutura As Double = 0
-            somaQtdeDistribuidaEstrutura = Double.Parse(ConsultarEstruturaPlanPorServico(info.Empresa_ept, info.Obra_ept,
+            Dim somaCompute As Object = ConsultarEstruturaPlanPorServico(info.Empresa_ept, info.Obra_ept,
                                                                                           info.Prod_ept, info.Contrato_ept,
                                                                                           info.Item_ept, info.Serv_ept,
-                                                                                          info.Sequencia_ept).GetDataSet().Tables(0).Compute("SUM(Qtde_ep)", ""))
+                                                                                          info.Sequencia_ept).GetDataSet().Tables(0).Compute("SUM(Qtde_ep)", "")
+            If Not IsDBNull(somaCompute) Then somaQtdeDistribuidaEstrutura = CDbl(somaCompute)
 
             ' Example: monthly rows for this sequence adding up to 80 reject any new quantity
             ' below 80.
