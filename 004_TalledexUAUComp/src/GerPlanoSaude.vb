@@ -630,7 +630,7 @@ Public Class GerPlanoSaude
 
         Try
             With RepoPlanoSaude
-                .Where.DataTermino_pls.Value = DAL.WhereParameter.Operand.IsNull
+                .Where.DataTermino_pls.Operator = DAL.WhereParameter.Operand.IsNull
                 .Query.AddOrderBy("Cod_pls", DAL.WhereParameter.Dir.ASC)
                 .Query.Load("AND")
             End With
@@ -703,7 +703,7 @@ Public Class GerPlanoSaude
             ' date matched against MesFolha_psd below.
             sql.Append(String.Format("          SELECT NumCapRH_Res, ISNULL(DataPgto_Res, DataPrevistaPgto_Res), {0}, CodProvDesc_PdRes, Empresa_CapRH FROM Rescisao", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res")) & vbNewLine)
             sql.Append("           INNER JOIN ProvDescRescisao ON ProvDescRescisao.NumCapRH_PdRes = Rescisao.NumCapRH_Res AND ProvDescRescisao.NumRes_PdRes = Rescisao.Num_Res")
-            sql.Append("           INNER JOIN CapacitacaoRH ON CapacitacaoRH.Num_CapRH = Rescisao.Num_Res" & vbNewLine)
+            sql.Append("           INNER JOIN CapacitacaoRH ON CapacitacaoRH.Num_CapRH = Rescisao.NumCapRH_Res" & vbNewLine)
             sql.Append("        ) AS Tab  " & vbNewLine)
             sql.Append("        ON Tab.NumCapRH_Cal = psb.NumCapRh_psb  " & vbNewLine)
             sql.Append("        AND Tab.CodProvDesc_PDC = psd.CodProvDesc_psd " & vbNewLine)
