@@ -851,10 +851,12 @@ Public Class GerPlanoSaudeBeneficiarios
             End If
 
 
-            oResultadoDepVal = ValidaSituacaoFunc(infoPlanoSaudeBeneficiario.NumCapRh_psb)
-            If (oResultadoDepVal.Sucesso = False) Then
-                oResultadoExec.Sucesso = False
-                oResultadoExec.AddMensagem(oResultadoDepVal.Mensagem)
+            If Not blnEncerra Then
+                oResultadoDepVal = ValidaSituacaoFunc(infoPlanoSaudeBeneficiario.NumCapRh_psb)
+                If (oResultadoDepVal.Sucesso = False) Then
+                    oResultadoExec.Sucesso = False
+                    oResultadoExec.AddMensagem(oResultadoDepVal.Mensagem)
+                End If
             End If
 
             'Valida se existem lançamentos de coparticipação nos meses anteriores ou superiores
@@ -1057,7 +1059,7 @@ Public Class GerPlanoSaudeBeneficiarios
                 .AppendLine("      	        SELECT * FROM PlanoSaudeEmpresa")
                 .AppendLine("      	         WHERE CodEmp_PlsEmp =  D.EmpDestino_CapRhTra")
                 .AppendLine(String.Format("     	               AND Codpls_PlsEmp = {0}", codigoPlanoSaude))
-                .AppendLine(String.Format("                     AND DataInicio_PlsEmp BETWEEN D.DataInicio_CapRhTra AND {0}", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, dataInicio), False)))
+                .AppendLine("                     AND DataInicio_PlsEmp <= D.DataInicio_CapRhTra")
                 .AppendLine("      ) ")
             End With
 
@@ -1148,7 +1150,7 @@ Public Class GerPlanoSaudeBeneficiarios
                 .AppendLine("      	        SELECT * FROM PlanoSaudeEmpresa")
                 .AppendLine("      	         WHERE CodEmp_PlsEmp =  D.EmpDestino_CapRhTra")
                 .AppendLine(String.Format("     	               AND Codpls_PlsEmp = {0}", codigoPlanoSaude))
-                .AppendLine(String.Format("                     AND DataInicio_PlsEmp BETWEEN D.DataInicio_CapRhTra AND {0}", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, dataInicio), False)))
+                .AppendLine("                     AND DataInicio_PlsEmp <= D.DataInicio_CapRhTra")
                 .AppendLine("      ) ")
 
             End With
@@ -1214,9 +1216,10 @@ Public Class GerPlanoSaudeBeneficiarios
 
                     If (infoPlanoSaudeBeneficiario.DataTermino_psb <> CDate(Nothing)) Then
                         .AppendLine(String.Format("   AND ((DataInicio_psb BETWEEN {0} AND {1})", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, infoPlanoSaudeBeneficiario.DataInicio_psb), False), FormatarDataBD(infoPlanoSaudeBeneficiario.DataTermino_psb, False)))
-                        .AppendLine(String.Format("    OR (DataTermino_psb BETWEEN {0} AND {1}))", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, infoPlanoSaudeBeneficiario.DataInicio_psb), False), FormatarDataBD(infoPlanoSaudeBeneficiario.DataTermino_psb, False)))
+                        .AppendLine(String.Format("    OR (DataTermino_psb BETWEEN {0} AND {1})", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, infoPlanoSaudeBeneficiario.DataInicio_psb), False), FormatarDataBD(infoPlanoSaudeBeneficiario.DataTermino_psb, False)))
+                        .AppendLine(String.Format("    OR (DataTermino_psb IS NULL AND DataInicio_psb <= {0}))", FormatarDataBD(infoPlanoSaudeBeneficiario.DataTermino_psb, False)))
                     Else
-                        .AppendLine(String.Format("   AND {0} BETWEEN DataInicio_psb AND DataTermino_psb", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, infoPlanoSaudeBeneficiario.DataInicio_psb), False)))
+                        .AppendLine(String.Format("   AND DataInicio_psb <= {0} AND (DataTermino_psb IS NULL OR DataTermino_psb >= {0})", FormatarDataBD(RetornaInicioFimMes(TipoDataRetorno.InicioMes, infoPlanoSaudeBeneficiario.DataInicio_psb), False)))
                     End If
 
                 End With
@@ -1645,7 +1648,7 @@ Public Class GerPlanoSaudeBeneficiarios
             oResultadoExec.Sucesso = True
 
             str.Append("SELECT * FROM PlanoSaudeDescontos ")
-            str.Append("INNER JOIN PlanoSaudeBeneficiarios ON PlanoSaudeBeneficiarios.Cod_psb = PlanoSaudeDescontos.CodBen_psd ")
+            str.Append("INNER JOIN PlanoSaudeBeneficiarios ON PlanoSaudeBeneficiarios.Cod_psb = PlanoSaudeDescontos.CodBen_psd AND PlanoSaudeBeneficiarios.CodPlano_psb = PlanoSaudeDescontos.CodPlano_psd ")
             str.Append(String.Format("WHERE PlanoSaudeBeneficiarios.NumCapRh_psb  =  {0} ", codFuncionario))
             str.Append(String.Format(" AND (PlanoSaudeDescontos.MesFolha_psd	  >= {0} ", mesFolha))
             str.Append(String.Format("  OR PlanoSaudeDescontos.MesReferencia_psd  >= {0})", mesFolha))
@@ -2067,7 +2070,7 @@ Public Class GerPlanoSaudeBeneficiarios
             str.Append("                              UNION " & vbCrLf)
             str.Append(String.Format("                             SELECT NumCapRH_Res, ISNULL(DataPgto_Res, DataPrevistaPgto_Res), {0}, CodProvDesc_PdRes, Empresa_CapRH FROM Rescisao", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res", False)) & vbCrLf)
             str.Append("                              INNER JOIN ProvDescRescisao ON ProvDescRescisao.NumCapRH_PdRes = Rescisao.NumCapRH_Res AND ProvDescRescisao.NumRes_PdRes = Rescisao.Num_Res")
-            str.Append("                              INNER JOIN CapacitacaoRH ON CapacitacaoRH.Num_CapRH = Rescisao.Num_Res" & vbCrLf)
+            str.Append("                              INNER JOIN CapacitacaoRH ON CapacitacaoRH.Num_CapRH = Rescisao.NumCapRH_Res" & vbCrLf)
             str.Append("                        ) As Tab  " & vbCrLf)
             str.Append("                        ON Tab.NumCapRH_Cal = psb.NumCapRh_psb  " & vbCrLf)
             str.Append("                        AND Tab.CodProvDesc_PDC = psd.CodProvDesc_psd " & vbCrLf)
@@ -2130,7 +2133,7 @@ Public Class GerPlanoSaudeBeneficiarios
             str.Append("                              UNION " & vbCrLf)
             str.Append(String.Format("                             SELECT NumCapRH_Res, ISNULL(DataPgto_Res, DataPrevistaPgto_Res), {0}, CodProvDesc_PdRes, Empresa_CapRH FROM Rescisao", ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res", False)) & vbCrLf)
             str.Append("                              INNER JOIN ProvDescRescisao ON ProvDescRescisao.NumCapRH_PdRes = Rescisao.NumCapRH_Res AND ProvDescRescisao.NumRes_PdRes = Rescisao.Num_Res")
-            str.Append("                              INNER JOIN CapacitacaoRH ON CapacitacaoRH.Num_CapRH = Rescisao.Num_Res" & vbCrLf)
+            str.Append("                              INNER JOIN CapacitacaoRH ON CapacitacaoRH.Num_CapRH = Rescisao.NumCapRH_Res" & vbCrLf)
             str.Append("                        ) AS Tab  " & vbCrLf)
             str.Append("                         ON Tab.NumCapRH_Cal = psb.NumCapRh_psb  " & vbCrLf)
             str.Append("                        AND Tab.CodProvDesc_PDC = psd.CodProvDesc_psd " & vbCrLf)
