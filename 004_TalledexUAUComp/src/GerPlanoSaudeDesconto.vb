@@ -305,8 +305,8 @@ Public Class GerPlanoSaudeDesconto
                     .Query.Load("AND")
 
                     If .RowCount > 0 Then
-                        vMsg = "VALOR " & CStr(Double.Parse(CStr(.GetColumn("Valor_psd")))) & " "
-                        vMsg = "DIRF " & IIf(Boolean.Parse(CStr(.GetColumn("Dirf_psd"))), "SIM", "NÃO") & " "
+                        vMsg &= " VALOR " & CStr(Double.Parse(CStr(.GetColumn("Valor_psd")))) & " "
+                        vMsg &= "DIRF " & IIf(Boolean.Parse(CStr(.GetColumn("Dirf_psd"))), "SIM", "NÃO") & " "
                     End If
                 End With
             End If
@@ -2080,13 +2080,13 @@ Public Class GerPlanoSaudeDesconto
 
             ' MAX returns a single row even when no launch exists. In that case the value is NULL
             ' and the dates are accepted.
-            sStrSql = String.Format("SELECT MAX(MesReferencia_psd) MesReferencia_psd FROM PlanoSaudeDescontos WHERE codplano_psd = {0} AND CodEmp_psd = {1}", infoPlanoSaudeEmp.Codpls_PlsEmp, infoPlanoSaudeEmp.CodEmp_PlsEmp)
+            sStrSql = String.Format("SELECT MIN(MesReferencia_psd) MesReferenciaMin_psd, MAX(MesReferencia_psd) MesReferencia_psd FROM PlanoSaudeDescontos WHERE codplano_psd = {0} AND CodEmp_psd = {1}", infoPlanoSaudeEmp.Codpls_PlsEmp, infoPlanoSaudeEmp.CodEmp_PlsEmp)
 
             rst = objPlanoSaudeDesconto.LoadSqlRecordset(sStrSql, Nothing, CommandTypeEnum.adCmdText)
 
             If Not rst.EOF AndAlso Not IsDBNull(rst.Fields("MesReferencia_psd").Value) Then
                 'Validação data inicio
-                If infoPlanoSaudeEmp.DataInicio_PlsEmp > rst.Fields("MesReferencia_psd").Value Then
+                If infoPlanoSaudeEmp.DataInicio_PlsEmp > rst.Fields("MesReferenciaMin_psd").Value Then
                     Valido = False
                 End If
 
