@@ -88,7 +88,7 @@ Partial Public Class GerCalculoFolha
             If Not String.IsNullOrEmpty(obras) Or Not String.IsNullOrWhiteSpace(obras) Then
                 .AppendFormat(String.Format("AND CapRhEmpresa.Obra_CapEmp IN ({0})", obras))
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("AND Num_CapRH IN ({0})", codigoFuncionario)
             End If
         End With
@@ -110,7 +110,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("    AND DataRescisao_CapRh BETWEEN {0}", dataInicio)
                 .AppendFormat("                               AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("AND Num_CapRH IN ({0})", codigoFuncionario)
             End If
         End With
@@ -169,7 +169,7 @@ Partial Public Class GerCalculoFolha
             If Not String.IsNullOrEmpty(obras) Or Not String.IsNullOrWhiteSpace(obras) Then
                 .AppendFormat(String.Format("AND CapRhEmpresa.Obra_CapEmp IN ({0})", obras))
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat(" AND Num_CapRH IN ({0})", codigoFuncionario)
             End If
         End With
@@ -188,7 +188,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("  WHERE dtAdimissao_CapRH BETWEEN {0}", dataInicio)
                 .AppendFormat("                              AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat(" AND Num_CapRH IN ({0})", codigoFuncionario)
             End If
         End With
@@ -290,7 +290,7 @@ Partial Public Class GerCalculoFolha
             .AppendLine("           WHERE NumFalta_Cal > 0")
             .AppendFormat("             AND DataFolha_Cal BETWEEN {0}", dataInicio)
             .AppendFormat("                                   AND {0}", dataTermino)
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("         AND NumCapRH_Cal IN ({0})", codigoFuncionario)
             End If
             .AppendFormat("             AND Calculo.Empresa_Cal  IN ({0})", empresa)
@@ -307,7 +307,7 @@ Partial Public Class GerCalculoFolha
             .AppendLine("           WHERE NumFalta_CalM > 0")
             .AppendFormat("             AND DataFolha_CalM BETWEEN {0}", dataInicio)
             .AppendFormat("                                    AND {0}", dataTermino)
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("         AND NumCapRH_CalM IN ({0})", codigoFuncionario)
             End If
 
@@ -343,7 +343,7 @@ Partial Public Class GerCalculoFolha
             If Not String.IsNullOrEmpty(obras) Or Not String.IsNullOrWhiteSpace(obras) Then
                 .AppendFormat(String.Format("        AND CapRhEmpresa.Obra_CapEmp IN ({0})", obras))
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("         AND NumCapRH_MovF IN ({0})", codigoFuncionario)
             End If
             .AppendLine("")
@@ -386,7 +386,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("             AND DataFolha_Cal BETWEEN {0}", dataInicio)
                 .AppendFormat("                                   AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("         AND NumCapRH_Cal IN ({0})", codigoFuncionario)
             End If
             .AppendLine("")
@@ -401,7 +401,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("             AND DataFolha_CalM BETWEEN {0}", dataInicio)
                 .AppendFormat("                                    AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("         AND NumCapRH_CalM IN ({0})", codigoFuncionario)
             End If
             .AppendLine("       ) TabCalculo")
@@ -426,7 +426,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("         WHERE Qtde_MovF > 0 AND MovFunc.MesMov_MovF BETWEEN {0}", dataInicio)
                 .AppendFormat("                                                        AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) Or Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then
                 .AppendFormat("             AND NumCapRH_MovF IN ({0})", codigoFuncionario)
             End If
             .AppendLine("       ) TABFaltasAux")

@@ -32,7 +32,7 @@ Partial Public Class GerCalculoFolha
         SQL.AppendFormat("                                AND {0}", dataTermino, False)
         SQL.AppendFormat("      AND Ferias.Empresa_Fer IN ({0})", empresa)
         If Not String.IsNullOrEmpty(obras) OrElse Not String.IsNullOrWhiteSpace(obras) Then SQL.AppendFormat(String.Format("AND Ferias.Obra_Fer IN ({0})", obras))
-        If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("  AND NumCapRH_FerDias IN ({0})", codigoFuncionario)
+        If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("  AND NumCapRH_FerDias IN ({0})", codigoFuncionario)
         SQL.AppendLine("   GROUP BY FeriasDias.NumCapRH_FerDias")
 
         Return SQL.ToString
@@ -60,7 +60,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("      AND DataFolha_FerDias BETWEEN {0}", dataInicio, False)
                 .AppendFormat("                                AND {0}", dataTermino, False)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat("  AND NumCapRH_FerDias IN ({0})", codigoFuncionario)
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat("  AND NumCapRH_FerDias IN ({0})", codigoFuncionario)
             .AppendLine("   GROUP BY FeriasDias.NumCapRH_FerDias, DataFolha_FerDias")
 
         End With
@@ -166,7 +166,7 @@ Partial Public Class GerCalculoFolha
         SQL.AppendFormat("                                    AND {0}", dataTermino)
         SQL.AppendFormat("             AND Calculo.Empresa_Cal  IN ({0})", empresa)
         If Not String.IsNullOrEmpty(obras) OrElse Not String.IsNullOrWhiteSpace(obras) Then SQL.AppendFormat(String.Format("        AND Calculo.Obra_Cal IN ({0})", obras))
-        If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("         AND NumCapRH_PDC IN ({0})", codigoFuncionario)
+        If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("         AND NumCapRH_PDC IN ({0})", codigoFuncionario)
         SQL.AppendLine("")
         SQL.AppendLine("           UNION")
         SQL.AppendLine("           SELECT Qtde_PDCM AS DiasNaoTrabCalc")
@@ -179,7 +179,7 @@ Partial Public Class GerCalculoFolha
         SQL.AppendFormat("                                    AND {0}", dataTermino)
         SQL.AppendFormat("             AND CalculoMes.Empresa_CalM  IN ({0})", empresa)
         If Not String.IsNullOrEmpty(obras) OrElse Not String.IsNullOrWhiteSpace(obras) Then SQL.AppendFormat(String.Format("        AND CalculoMes.Obra_CalM  IN ({0})", obras))
-        If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("         AND NumCapRH_PDCM IN ({0})", codigoFuncionario)
+        If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("         AND NumCapRH_PDCM IN ({0})", codigoFuncionario)
         SQL.AppendLine("       ) TABCalculo")
         SQL.AppendLine("")
         SQL.AppendLine("       UNION")
@@ -195,7 +195,7 @@ Partial Public Class GerCalculoFolha
         SQL.AppendFormat("         AND CapRhEmpresa.DataFolha_CapEmp BETWEEN {0}", dataInicio)
         SQL.AppendFormat("                                                AND {0}", dataTermino)
         If Not String.IsNullOrEmpty(obras) OrElse Not String.IsNullOrWhiteSpace(obras) Then SQL.AppendFormat(String.Format("    AND CapRhEmpresa.Obra_CapEmp IN ({0})", obras))
-        If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("     AND NumCapRH_MovF IN ({0})", codigoFuncionario)
+        If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then SQL.AppendFormat("     AND NumCapRH_MovF IN ({0})", codigoFuncionario)
         SQL.AppendLine("")
         SQL.AppendLine("       ) TabAtestado")
         SQL.AppendLine("   GROUP BY TabAtestado.Num_CapRH")
@@ -233,7 +233,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("             AND DataFolha_PDC  BETWEEN {0}", dataInicio)
                 .AppendFormat("                                    AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat("         AND NumCapRH_PDC IN ({0})", codigoFuncionario)
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat("         AND NumCapRH_PDC IN ({0})", codigoFuncionario)
             .AppendLine("")
             .AppendLine("           UNION")
             .AppendLine("           SELECT Qtde_PDCM AS DiasNaoTrabCalc")
@@ -246,7 +246,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("             AND DataFolha_PDCM  BETWEEN {0}", dataInicio)
                 .AppendFormat("                                    AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat("         AND NumCapRH_PDCM IN ({0})", codigoFuncionario)
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat("         AND NumCapRH_PDCM IN ({0})", codigoFuncionario)
             .AppendLine("       ) TabCalculo")
             .AppendLine("")
             .AppendLine("   UNION")
@@ -260,7 +260,7 @@ Partial Public Class GerCalculoFolha
                 .AppendFormat("     AND MovFunc.MesMov_MovF BETWEEN {0}", dataInicio)
                 .AppendFormat("                                 AND {0}", dataTermino)
             End If
-            If Not String.IsNullOrEmpty(codigoFuncionario) OrElse Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat(" AND NumCapRH_MovF IN ({0})", codigoFuncionario)
+            If Not String.IsNullOrWhiteSpace(codigoFuncionario) Then .AppendFormat(" AND NumCapRH_MovF IN ({0})", codigoFuncionario)
             .AppendLine("")
             .AppendLine("   ) TabAtestado")
             .AppendLine("   GROUP BY TabAtestado.Num_CapRH, TabAtestado.MesReferencia")
