@@ -86,13 +86,14 @@ Public Class GerEntrega
 			End If
 
 			If (intCondPagto <> -1) Then
-				' Only payment option and delivery number take a comparison operator. The
+				' Payment option, quotation and delivery number take a comparison operator. The
 				' other filters always compare for equality.
 				DAOEntrega.Where.CondPag_ent.Operator = SinalCondPagto
 				DAOEntrega.Where.CondPag_ent.Value = intCondPagto
 			End If
 
 			If (intNumCot <> -1) Then
+				DAOEntrega.Where.NumCot_ent.Operator = SinalNumCot
 				DAOEntrega.Where.NumCot_ent.Value = intNumCot
 			End If
 
