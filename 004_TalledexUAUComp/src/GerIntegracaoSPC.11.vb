@@ -79,6 +79,7 @@ Partial Public Class GerIntegracaoSPC
                 msg = String.Format("{0} Configuração não encontrada!.", msg)
                 resultadoEnvio.LimparMensagem()
                 resultadoEnvio.AddMensagem(msg)
+                resultadoEnvio.Sucesso = False
                 Return resultadoEnvio
             End If
 
@@ -88,6 +89,7 @@ Partial Public Class GerIntegracaoSPC
                 msg = String.Format("{0} A empresa da parcela não possui configuração de integração vinculada!.", msg)
                 resultadoEnvio.LimparMensagem()
                 resultadoEnvio.AddMensagem(msg)
+                resultadoEnvio.Sucesso = False
                 Return resultadoEnvio
             End If
 
@@ -168,8 +170,8 @@ Partial Public Class GerIntegracaoSPC
             gerEventos.InserirEventos(gerEventos.MontarInfoEventos(String.Format("SPC {0}-{1}-{2}-{3}-{4}-{5}-{6}", oParcela.Empresa, oParcela.Obra, _
                                                                                  oParcela.NumVen, oParcela.numParc, oParcela.NumParcGer, _
                                                                                  oParcela.TipoPar, oParcela.CodPes), "Integração SPC", "Exclusão", usuario, _
-                                                                                 "Rotina de envio SPC Brasil", String.Format("Erro no fluxo de envio. Objeto:{0}.\n" & _
-                                                                                                                             "Operador:{1}.\n{2}. Exceção: {3}.", _
+                                                                                 "Rotina de envio SPC Brasil", String.Format("Erro no fluxo de envio. Objeto:{0}." & vbCrLf & _
+                                                                                                                             "Operador:{1}." & vbCrLf & "{2}. Exceção: {3}.", _
                                                                                                                              config.ToString, idOperador, _
                                                                                                                              dadosWsSpcBrasil.ToString, ex.Message)))
             Throw
