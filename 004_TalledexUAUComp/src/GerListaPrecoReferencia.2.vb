@@ -456,7 +456,7 @@ Partial Public Class GerListaPrecoReferencia
             With listaPrecoRef
                 ' Statuses 0 to 3 get a label. Any other value shows as an empty text.
                 .Query.AddResultExpression("CASE WHEN Status_lpr = 0 THEN '0 - Em aberto' WHEN Status_lpr = 1 THEN '1 - Em análise' WHEN Status_lpr = 2 THEN '2 - Aprovada' WHEN Status_lpr = 3 THEN '3 - Migrada' ELSE '' END", "Desc_Status")
-                .Query.AddResultExpression("CASE WHEN CodServFrete_lpr IS NOT NULL THEN CodServFrete_lpr + ' ' + Descr_comp ELSE ''  END", "ServicoFrete")
+                .Query.AddResultExpression("CASE WHEN CodServFrete_lpr IS NOT NULL THEN CodServFrete_lpr + ' ' + COALESCE(Descr_comp, '') ELSE ''  END", "ServicoFrete")
                 .Query.AddResultExpression("CASE WHEN Tipo_lpr = 0 THEN '0 - Básica' WHEN Tipo_lpr = 1 THEN '1 - Acordo corp.' ELSE '' END", "Desc_Tipo")
                 ' A left join keeps lists with no matching composition. ServicoFrete is blank
                 ' when CodServFrete_lpr is null.
