@@ -485,9 +485,9 @@ Partial Public Class GerProventoDesconto
                 End If
             Else
                 If rst.Fields("NumCapRH_PDFunc").Value > 0 Then
-                    InserirHistoricoProvDescFuncESocialAposEvento(rst, eventoConf, rst.Fields("NumCapRH_PDFunc").Value, usuarioLogado)
+                    resultado = InserirHistoricoProvDescFuncESocialAposEvento(rst, eventoConf, rst.Fields("NumCapRH_PDFunc").Value, usuarioLogado)
                 Else
-                    InserirHistoricoProvDescEmpESocialAposEvento(rst, eventoConf, usuarioLogado)
+                    resultado = InserirHistoricoProvDescEmpESocialAposEvento(rst, eventoConf, usuarioLogado)
                 End If
             End If
 
