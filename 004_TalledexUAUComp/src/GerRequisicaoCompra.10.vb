@@ -143,12 +143,10 @@ Partial Public Class GerRequisicaoCompra
                 ' passed as the second argument.
                 .Joins("EmpObras").Empresa_temp.JoinColumn = "Empresa"
                 .Joins("EmpObras").Obra_temp.JoinColumn = "Obra"
-                .Joins.Add("SELECT icfo.CodIns_icfo, CurvaABC.EmpresaOrc_abc, CurvaABC.ObraOrc_abc " & _
+                .Joins.Add("SELECT DISTINCT icfo.CodIns_icfo, CurvaABC.EmpresaOrc_abc, CurvaABC.ObraOrc_abc " & _
                              "FROM ItensControleFisicoOrcamento icfo " & vbCrLf & _
                              vbTab & vbTab & vbTab & vbTab & "             INNER JOIN ControleFisicoOrcamento cfo ON cfo.Num_cfo = icfo.NumCfo_icfo" & vbCrLf & _
                              vbTab & vbTab & vbTab & vbTab & "             INNER JOIN CurvaABC ON Num_abc = NumAbc_cfo", "EmLFF", JoinParameter.enumJoinType._LEFT, True)
-                ' An item listed in more than one control list for the same company and site
-                ' repeats the row.
                 .Joins("EmLFF").Empresa_temp.JoinColumn = CurvaABC.ColumnNames.EmpresaOrc_abc
                 .Joins("EmLFF").Obra_temp.JoinColumn = CurvaABC.ColumnNames.ObraOrc_abc
                 .Joins("EmLFF").Insumo_temp.JoinColumn = ItensControleFisicoOrcamento.ColumnNames.CodIns_icfo
