@@ -3290,7 +3290,7 @@ Public Class GerUsuarios
                 .Where.Email_usr.Operator = WhereParameter.Operand.Not_Equal
                 .Where.Email_usr.Value = DBNull.Value
                 .Where.Email_usr.Operator = WhereParameter.Operand.Not_Equal
-                .Where.Email_usr.Value = "''"
+                .Where.Email_usr.Value = String.Empty
 
                 .Query.AddOrderBy(Repositorio.Usuarios.ColumnNames.Nome_usr, DAL.WhereParameter.Dir.ASC)
                 .Query.Load(WhereParameter.Conj.AND_)
