@@ -15,4 +15,12 @@ Public Class AutenticadorTests
 
         Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM LogUsoSistema WHERE Usuario_lus = 'U17510' AND BancoTipoProducao_lus = 0")))
     End Sub
+
+    ''' <summary>A login with no permission row for the program gets the "no value" flag, not an error.</summary>
+    <Fact>
+    Public Sub ListaPermissoesDeUsuarioSemPermissaoNaoLancaErro()
+        Dim permissoes = New Talledex.UAU.Comp.GerPermissoes().ListaPermissoes("SEMPERM97", "GECLI")
+
+        Assert.Equal({Talledex.UAU.Comp.EnumPermissaoUAU.SemValorAtribuido}, permissoes)
+    End Sub
 End Class

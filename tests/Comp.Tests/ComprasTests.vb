@@ -82,4 +82,36 @@ Public Class ComprasTests
 
         Assert.Contains("Não foi possível realizar a confirmação do processo: 1, da Empresa: 24950 Obra: 24950, pois o mesmo é do tipo 18 - Folha de pagamento", resposta)
     End Sub
+
+    ''' <summary>
+    ''' A delivery item deleted by its full key is gone, and the item of another delivery stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeEntregaExcluidoPelaChaveSai()
+        _banco.Executar("INSERT INTO ItensEntrega (Empresa_ItensEnt, NumCot_ItensEnt, CondPag_ItensEnt, CodIns_ItensEnt, CodForn_ItensEnt, NumEnt_ItensEnt, Qtde_ItensEnt) VALUES " &
+                        "(32740, 74001, 1, 'INS7401', 74001, 1, 5), (32740, 74001, 1, 'INS7401', 74001, 2, 3)")
+
+        Assert.True(New Talledex.UAU.Comp.GerItensEntrega().DeletaItensEntregaPorChave(32740, 74001, 1, 74001, 1, "INS7401"))
+
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM ItensEntrega WHERE Empresa_ItensEnt = 32740 AND NumEnt_ItensEnt = 1")))
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM ItensEntrega WHERE Empresa_ItensEnt = 32740 AND NumEnt_ItensEnt = 2")))
+    End Sub
+
+    ''' <summary>
+    ''' Two pending material items of one work come back as one row for that work, with their count and total.
+    ''' </summary>
+    <Fact>
+    Public Sub ItensPendentesContadosPorEmpresaEObra()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32741, 'Empresa 74100')")
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32741, 'P7410', 'Obra 74100')")
+        _banco.Executar("INSERT INTO Pedidos (Empresa_ped, Obra_ped, Cod_ped, Tipo_ped) VALUES (32741, 'P7410', 74100, 8)")
+        _banco.Executar("INSERT INTO ItensCot_temp (Empresa_temp, Obra_temp, NumPedido_temp, Insumo_temp, ItemPed_Temp, Cotacao_temp, Excluido_temp, Estagio_temp, Cotada_temp, QtdeCot_temp, PrecoOrc_temp) VALUES " &
+                        "(32741, 'P7410', 74100, 'I7410', 1, 0, 0, 6, 2, 2, 10), (32741, 'P7410', 74100, 'I7411', 2, 0, 0, 7, 2, 1, 5.5)")
+
+        Dim itens = New Talledex.UAU.Comp.GerItensPedidos().ContarItensPedidosPendentesAgrupadoPorEmpresaObra("32741|P7410", "", "")
+
+        Assert.Equal(1, itens.RowCount)
+        Assert.Equal(2, CInt(itens.GetColumn("QuantidadeTotal")))
+        Assert.Equal(25.5D, Convert.ToDecimal(itens.GetColumn("Total")))
+    End Sub
 End Class

@@ -125,4 +125,32 @@ Public Class FolhaTests
 
         Assert.Equal({"M1", "M2", "M3"}, {#2022-12-01#, #2023-03-01#, #2023-08-01#}.Select(Function(d) ger.RetornarMatriculaNoTempo(31057, d)))
     End Sub
+
+    ''' <summary>Deleting a lotação whose site still has an allocated employee is refused and leaves the lotação in place.</summary>
+    <Fact>
+    Public Sub LotacaoComFuncionarioAlocadoNaoEhExcluida()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (29190, 'Funcionario 29190')")
+        _banco.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH) VALUES (29190, 29190)")
+        _banco.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (29190, 29190, 'L2919', '2020-01-01')")
+        _banco.Executar("INSERT INTO CapRhAlocacao (Empresa_CapRhAloc, Obra_CapRhAloc, NumCapRh_CapRhAloc, Qtde_CapRhAloc, DataFolha_CapRhAloc) VALUES (29190, 'L2919', 29190, 10, '2024-05-01')")
+        Dim info As New Talledex.UAU.Repositorio.LotacaoTributariaInfo With {.Num_LotTrib = 29190, .EmpObr_LotTrib = 29190, .CodObr_LotTrib = "L2919"}
+
+        Dim resultado = New Talledex.UAU.Comp.GerLotacaoTributaria().ExcluirLotacao(info)
+
+        Assert.False(resultado.Sucesso)
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM LotacaoTributaria WHERE Num_LotTrib = 29190")))
+    End Sub
+
+    ''' <summary>An S1005 inclusion event writes the company/worksite history row and reports success.</summary>
+    <Fact>
+    Public Sub InclusaoDoHistoricoDaEmpresaRelataSucesso()
+        Dim evento As New Talledex.UAU.Repositorio.EventoConfirmadoInfo With {
+            .CodEmp_evtc = 27900, .NumSeq_evtc = 27900, .CodTipo_evtc = "S1005", .AcaoEvento_evtc = 1,
+            .IdRegistro_evtc = "27900|F279A", .XMLEvento_evtc = "<evento/>", .DataInicio_evtc = #2024-05-01#}
+
+        Dim resultado = New Talledex.UAU.Comp.GerHistoricosESocial().PreparaHistorico(evento, "TESTE", 2)
+
+        Assert.True(resultado.Sucesso)
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM HistoricoEmpresaEstabelecimento WHERE CodEmp_HistEmpEst = 27900 AND CodObr_HistEmpEst = 'F279A'")))
+    End Sub
 End Class

@@ -307,4 +307,17 @@ Public Class ObrasTests
             Assert.Equal({"24770", "24771"}, codigos.OrderBy(Function(c) c))
         End Using
     End Sub
+
+    ''' <summary>Deleting one asset's depreciation keeps the monthly rows of the other asset of the same process.</summary>
+    <Fact>
+    Public Sub ExcluirDepreciacaoDeUmPatrimonioMantemAsDosOutrosDoProcesso()
+        _banco.Executar("INSERT INTO DepreciacaoMes (NumPat_DepMes, Ano_DepMes, Empresa_DepMes, NumProc_DepMes, Obra_DepMes, CodIns_DepMes, DataDepreciacao_DepMes, Valor_DepMes, Taxa_DepMes, ValDiferenca_DepMes) " &
+                        "VALUES (9701, 2026, 9701, 970, 'DP97', 'INS97', '2026-01-31', 10, 1, 0), (9702, 2026, 9701, 970, 'DP97', 'INS97', '2026-01-31', 20, 1, 0)")
+
+        Dim resultado = New Talledex.UAU.Comp.GerPatrimonio().ExcluirDepreciacaoPatrimonio(9701, "DP97", 970, 9701)
+
+        Assert.True(resultado.Sucesso)
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM DepreciacaoMes WHERE NumPat_DepMes = 9701")))
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM DepreciacaoMes WHERE NumPat_DepMes = 9702")))
+    End Sub
 End Class
