@@ -3308,6 +3308,15 @@ WHERE  class = 1
         Return coluna & " IN (" & String.Join(", ", nomes) & ")"
     End Function
 
+    ''' <summary>
+    ''' Closes the recordset when there is one and it is not closed yet.
+    ''' </summary>
+    Friend Shared Sub FecharRecordset(ByVal rs As UAUADODB.Recordset)
+        If rs IsNot Nothing AndAlso rs.State <> UAUADODB.ObjectStateEnum.adStateClosed Then
+            rs.Close()
+        End If
+    End Sub
+
 #End Region
 
 End Class

@@ -79,11 +79,8 @@ Public Class AprovacaoPendenteContrato
 
             End If
 
-            If listaEmpresaRetorno.Trim <> "" Then
-                ' Drops the empty items of cases with no result and the trailing comma.
-                listaEmpresaRetorno = String.Join(",", listaEmpresaRetorno.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
-            End If
-            Return listaEmpresaRetorno
+            ' Drops the empty items of cases with no result and the trailing comma.
+            Return estruturaAprov.RemoverItensVazios(listaEmpresaRetorno)
         Catch ex As Exception
             Throw
         End Try

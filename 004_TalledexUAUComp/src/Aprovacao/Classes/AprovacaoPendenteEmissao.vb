@@ -86,11 +86,7 @@ Public Class AprovacaoPendenteEmissao
             End If
 
             ' Drops the empty entries left by cases that found nothing, and the comma after the last case.
-            If listaGeral.Trim <> "" Then
-                listaGeral = String.Join(",", listaGeral.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
-            End If
-
-            Return listaGeral
+            Return estruturaAprovEmpresa.RemoverItensVazios(listaGeral)
 
         Catch ex As Exception
             Throw
@@ -281,16 +277,15 @@ Public Class AprovacaoPendenteEmissao
             Else
                 resultado = ""
             End If
-            rsEstAprovCaso3.Close()
 
             Return resultado
 
         Catch ex As Exception
             Throw
         Finally
-            If rsEMissoesPendentes IsNot Nothing AndAlso rsEMissoesPendentes.State <> ObjectStateEnum.adStateClosed Then rsEMissoesPendentes.Close()
-            If rsAprovacaoEmissao IsNot Nothing AndAlso rsAprovacaoEmissao.State <> ObjectStateEnum.adStateClosed Then rsAprovacaoEmissao.Close()
-            If rsEstAprovCaso3 IsNot Nothing AndAlso rsEstAprovCaso3.State <> ObjectStateEnum.adStateClosed Then rsEstAprovCaso3.Close()
+            MetodosGerais.FecharRecordset(rsEMissoesPendentes)
+            MetodosGerais.FecharRecordset(rsAprovacaoEmissao)
+            MetodosGerais.FecharRecordset(rsEstAprovCaso3)
         End Try
     End Function
     ''' <summary>
@@ -337,15 +332,14 @@ Public Class AprovacaoPendenteEmissao
             Else
                 resultado = ""
             End If
-            rsEstAprovCaso.Close()
 
             Return resultado
         Catch ex As Exception
             Throw
         Finally
-            If rsEMissoesPendentes IsNot Nothing AndAlso rsEMissoesPendentes.State <> ObjectStateEnum.adStateClosed Then rsEMissoesPendentes.Close()
-            If rsAprovacaoEmissao IsNot Nothing AndAlso rsAprovacaoEmissao.State <> ObjectStateEnum.adStateClosed Then rsAprovacaoEmissao.Close()
-            If rsEstAprovCaso IsNot Nothing AndAlso rsEstAprovCaso.State <> ObjectStateEnum.adStateClosed Then rsEstAprovCaso.Close()
+            MetodosGerais.FecharRecordset(rsEMissoesPendentes)
+            MetodosGerais.FecharRecordset(rsAprovacaoEmissao)
+            MetodosGerais.FecharRecordset(rsEstAprovCaso)
         End Try
     End Function
 
@@ -665,13 +659,13 @@ Public Class AprovacaoPendenteEmissao
                                             ' Case 4 only needs the range to exist for the user
                                             ' with some entry. The approval level is not checked.
                                             If tipoCaso = CasoAprovacaoPendente.Caso4 Then
-                                                If listaProcParc.Count > 0 AndAlso Not listaEmissaoPendente.ContainsKey(EmissaoPendente) Then '' Se no caso 4 o empresa é cadastrada, já adiciona
-                                                    listaEmissaoPendente.Add(EmissaoPendente, EmissaoPendente)
+                                                If listaProcParc.Count > 0 Then '' Se no caso 4 o empresa é cadastrada, já adiciona
+                                                    listaEmissaoPendente(EmissaoPendente) = EmissaoPendente
                                                 End If
 
-                                            ElseIf listaProcParc.ContainsKey(nivelAprovUsuario) AndAlso Not listaEmissaoPendente.ContainsKey(EmissaoPendente) Then ''no caso 5, a emissão deve ter uma faixa aprovada e a mesma ter uma estrutura de aprovação associada
+                                            ElseIf listaProcParc.ContainsKey(nivelAprovUsuario) Then ''no caso 5, a emissão deve ter uma faixa aprovada e a mesma ter uma estrutura de aprovação associada
 
-                                                listaEmissaoPendente.Add(EmissaoPendente, EmissaoPendente)
+                                                listaEmissaoPendente(EmissaoPendente) = EmissaoPendente
                                             End If
 
                                         End If

@@ -80,7 +80,7 @@ Namespace Aprovacao.Classes
                 End If
 
                 ' Drops the empty items left by cases that found nothing.
-                Return String.Join(",", listaAprovacao.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
+                Return dadosMedicao.RemoverItensVazios(listaAprovacao)
             Catch ex As Exception
                 Throw
             End Try

@@ -84,7 +84,7 @@ Namespace Aprovacao.Classes
                     End If
                 End If
                 ' Drops the empty items left by cases that found nothing.
-                CriarListaAprovacaoPendente = String.Join(",", CriarListaAprovacaoPendente.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
+                CriarListaAprovacaoPendente = estruturaEmp.RemoverItensVazios(CriarListaAprovacaoPendente)
 
             Catch ex As Exception
                 Throw

@@ -288,9 +288,9 @@ Namespace Aprovacao.Classes
             Catch ex As Exception
                 Throw
             Finally
-                FecharRecordset(rsAprovPed)
-                FecharRecordset(rsItensPed)
-                FecharRecordset(rsEstAprovUsr)
+                MetodosGerais.FecharRecordset(rsAprovPed)
+                MetodosGerais.FecharRecordset(rsItensPed)
+                MetodosGerais.FecharRecordset(rsEstAprovUsr)
             End Try
         End Function
 
@@ -609,9 +609,9 @@ Namespace Aprovacao.Classes
             Catch ex As Exception
                 Throw
             Finally
-                FecharRecordset(rsAprovPed)
-                FecharRecordset(rsItensPed)
-                FecharRecordset(rsEstAprovUsr)
+                MetodosGerais.FecharRecordset(rsAprovPed)
+                MetodosGerais.FecharRecordset(rsItensPed)
+                MetodosGerais.FecharRecordset(rsEstAprovUsr)
             End Try
         End Function
 
@@ -1181,12 +1181,6 @@ Namespace Aprovacao.Classes
             Return expCla
 
         End Function
-
-        Private Sub FecharRecordset(ByVal rs As Recordset)
-            If Not IsNothing(rs) AndAlso rs.State <> 0 Then
-                rs.Close()
-            End If
-        End Sub
 
         Private Function ObterCodigoTipoPedido(ByVal tipo As TipoPedidoCot) As Integer
             Try

@@ -149,7 +149,7 @@ Namespace Aprovacao.Classes
                 End If
 
                 ' Empty when no case produced keys.
-                Return String.Join(",", strRetorno.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
+                Return estruturaEmpresa.RemoverItensVazios(strRetorno)
             Catch ex As Exception
                 ' Propagar exceção para camada superior
                 Throw

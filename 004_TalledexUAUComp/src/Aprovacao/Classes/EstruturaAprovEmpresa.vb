@@ -640,6 +640,14 @@ Namespace Aprovacao.Classes
         End Function
 
         ''' <summary>
+        ''' Drops the empty items of a comma-separated list, such as those left by cases that found
+        ''' nothing or by a trailing comma. For example, ",1|A,,2|B," gives "1|A,2|B".
+        ''' </summary>
+        Public Function RemoverItensVazios(lista As String) As String
+            Return String.Join(",", lista.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries))
+        End Function
+
+        ''' <summary>
         ''' Turns the pairs that fn_listempobr returns for the listed companies into
         ''' "empresa|obra,...". For example, (1,"A1") and (2,NULL) give "1|A1,2|".
         ''' </summary>
