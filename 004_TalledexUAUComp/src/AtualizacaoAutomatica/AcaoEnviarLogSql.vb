@@ -206,22 +206,6 @@ Namespace AtualizacaoAutomatica
 
         End Sub
 
-        Private Sub DeletarLogSql(ByVal numeroRegistrosLog As Integer)
-            Dim strSQL As New System.Text.StringBuilder
-
-            Dim LogSql As New Talledex.UAU.Repositorio.LogSQL
-
-            With strSQL
-                .AppendLine("DELETE FROM " & LogSql.QuerySource & " ")
-                .AppendLine("WHERE Num_LogSQL ")
-                .AppendLine("IN(")
-                .AppendLine("SELECT TOP " & numeroRegistrosLog & " Num_LogSQL Num_LogSQL ")
-                .AppendLine("FROM " & LogSql.QuerySource & ")")
-            End With
-
-            LogSql.ExecuteSql(strSQL.ToString)
-        End Sub
-
         Private Sub DeletarLogSql(ByVal logsEnviados As List(Of DTOLogSql))
             Dim chaves As New List(Of String)
             Dim parametros As New System.Collections.Specialized.ListDictionary
