@@ -659,10 +659,7 @@ Public Class CalculoPlanoSaude
             End Select
 
             ' The returned text holds only this error, while the report keeps every error.
-            AdicionaErroFuncionario(tipoErro, capacitacao, mensagem, dependente.Nome_pes)
-
-            Dim erros = _RelatorioErros(tipoErro)
-            Dim f = erros(erros.Count - 1)
+            Dim f = AdicionaErroFuncionario(tipoErro, capacitacao, mensagem, dependente.Nome_pes)
             stb.AppendLine(String.Format(" {0} -|{1} -|{2} -|{3} ", f.CodigoFuncionario, f.Beneficiario, f.EmpresaObra, f.Mensagem))
 
             Return stb.ToString
@@ -672,7 +669,7 @@ Public Class CalculoPlanoSaude
 
     End Function
 
-    Private Sub AdicionaErroFuncionario(tipoErro As Byte, capacitacao As CapacitacaoRHInfo, motivo As String, beneficiario As String)
+    Private Function AdicionaErroFuncionario(tipoErro As Byte, capacitacao As CapacitacaoRHInfo, motivo As String, beneficiario As String) As ErroFuncionario
         Dim erro As ErroFuncionario
         erro = New ErroFuncionario
         Dim pess As New Pessoas
@@ -694,7 +691,8 @@ Public Class CalculoPlanoSaude
         End If
 
         _RelatorioErros(tipoErro).Add(erro)
-    End Sub
+        Return erro
+    End Function
 
     Private Function ProvDescAtivoEmpresa(codigoRubrica As Integer) As Boolean
         Try
