@@ -152,7 +152,6 @@ Public Class CalculoFechamentoMesFuncionarioExecute
             HorasExtras.curAcumDSRExtra = 0
             HorasExtras.curAcumCOMISSAO = 0
             HorasExtras.curAcumTAREFA = 0
-            HorasExtras.curAcumEventoSalario = 0
             HorasExtras.curAcumFERIAS = 0
             HorasExtras.cur13Acum = 0
         End If
