@@ -172,8 +172,10 @@ Namespace AtualizacaoAutomatica
                             .IntExt_pcg = EnumOrigemVisualizadoreResultado.UAU
                         End With
 
-                        If regPastasConsultaGeral("Cod_pcg").ToString.LastIndexOf(".") >= 0 Then
-                            strCodPastaGeral = regPastasConsultaGeral("Cod_pcg").ToString.Substring(0, regPastasConsultaGeral("Cod_pcg").ToString.LastIndexOf("."))
+                        Dim codPasta As String = regPastasConsultaGeral("Cod_pcg").ToString
+                        Dim posUltimoPonto As Integer = codPasta.LastIndexOf(".")
+                        If posUltimoPonto >= 0 Then
+                            strCodPastaGeral = codPasta.Substring(0, posUltimoPonto)
                             consultageral.InserirPastasConsultaGeral(strCodPastaGeral, auxPastaGerInfo)
                         Else
                             ' A top-level folder (no dot in its code) has no parent to be numbered under, so it keeps the code it came with.
