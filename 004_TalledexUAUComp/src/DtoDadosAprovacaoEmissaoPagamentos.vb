@@ -250,6 +250,9 @@ Public Class DtoDadosAprovacaoEmissaoPagamentos
             ' reflects only approvals that already existed.
             For index = 0 To InfoAprovacoes.GetUpperBound(0)
 
+                ' The loop stops once the running count reaches the required count. With 3
+                ' required, 1 already given and 4 entries in InfoAprovacoes, only 2 rows are
+                ' inserted. The extra entries are never written.
                 If numeroDeAprovacoesRealizadas >= numeroAprovacoesNecessarias Then
                     Exit For
                 End If
@@ -286,13 +289,6 @@ Public Class DtoDadosAprovacaoEmissaoPagamentos
                 GerProcessoPagamento.InserirAprovacao(AprovEmissaoInfo)
 
                 numeroDeAprovacoesRealizadas += 1
-
-                ' The loop stops when the running count reaches the required count exactly.
-                ' With 3 required, 1 already given and 4 entries in InfoAprovacoes, only 2
-                ' rows are inserted. The extra entries are never written.
-                If numeroDeAprovacoesRealizadas = numeroAprovacoesNecessarias Then
-                    Exit For
-                End If
 
             Next
 

@@ -65,6 +65,9 @@ Public Class DtoDadosAprovacaoFechamentoCompra
             ' the loop covers indexes 0 to 2. An empty array gives -1 and writes nothing.
             Dim TotLinhas As Integer = InfoAprovacoes.GetUpperBound(0)
 
+            ' Stops writing once the required count is reached, so extra entries are dropped.
+            ' Example: 3 required, 1 recorded, 4 entries in InfoAprovacoes writes 2 rows, and
+            ' the flag becomes True.
             While i <= TotLinhas AndAlso qtdeEtapas < TotAprovDepto
 
                 InfoAprovacaoFechamento = New AprovacaoFechamentoCompraInfo
@@ -90,13 +93,6 @@ Public Class DtoDadosAprovacaoFechamentoCompra
                 GravarAprovacaoFechamentoCompra(InfoAprovacaoFechamento)
 
                 qtdeEtapas = qtdeEtapas + 1
-
-                ' Stops writing once the required count is reached, so extra entries are dropped.
-                ' Example: 3 required, 1 recorded, 4 entries in InfoAprovacoes writes 2 rows, and
-                ' the flag becomes True.
-                If qtdeEtapas = TotAprovDepto Then
-                    Exit While
-                End If
 
                 i = i + 1
             End While

@@ -465,6 +465,9 @@ Public Class DtoDadosAprovacaoSimulacaoConf : Inherits DtoAprovacao : Implements
             ' expose CodCargo_ApSC, CodDep_ApSC and NumJusAprov_apSC. An empty array (upper bound
             ' -1) records nothing.
             For index = 0 To InfoAprovacoes.GetUpperBound(0)
+                ' Recording stops once the required count is reached, and the remaining items are
+                ' ignored. For example, with 3 required, 1 existing and 4 items, 2 are written and
+                ' contador ends at 3.
                 If contador >= NumeroAprovacaoFaixa Then Exit For
                 Info = New AprovacaoSimulacaoConfInfo
                 With Info
@@ -485,12 +488,6 @@ Public Class DtoDadosAprovacaoSimulacaoConf : Inherits DtoAprovacao : Implements
                 End With
                 GravarAprovacaoSimulacaoConf(Info)
                 contador = contador + 1
-                ' Recording stops once the required count is reached, and the remaining items are
-                ' ignored. For example, with 3 required, 1 existing and 4 items, 2 are written and
-                ' contador ends at 3.
-                If contador = NumeroAprovacaoFaixa Then
-                    Exit For
-                End If
             Next
             ' Approvals already recorded at or above the required number also set the flag.
             If contador >= NumeroAprovacaoFaixa Then
