@@ -30,7 +30,6 @@ Public MustInherit Class EstruturaBase
             ' GetProperties does not promise declaration order, so the fields are sorted by
             ' Sequencia before they are joined.
             Dim arrayListLayoutReg As PropertyInfo() = registros.GetType().GetProperties()
-            Dim arrayList As New ArrayList
             Dim linhaArquivo As String = ""
             For Each itemPropInfo As PropertyInfo In arrayListLayoutReg
                 Try
@@ -45,27 +44,12 @@ Public MustInherit Class EstruturaBase
 
             ' A LayoutRegistro property left Nothing is no field of the line and is skipped.
             Dim registro As IRegistroBase = registros
-            arrayLayoutReg = arrayLayoutReg.Where(Function(p) p.GetValue(registro, Nothing) IsNot Nothing).OrderBy(Function(p) CType(p.GetValue(registro, Nothing), LayoutRegistro).Sequencia).ToList()
+            Dim campos As List(Of LayoutRegistro) = arrayLayoutReg.Select(Function(p) CType(p.GetValue(registro, Nothing), LayoutRegistro)).Where(Function(c) c IsNot Nothing).OrderBy(Function(c) c.Sequencia).ToList()
 
-            Dim itemlayout As String = ""
-            ' Pegando cada layout de cada campo
-            For Each itemLayoutRegistroInfo As PropertyInfo In arrayLayoutReg
-                Try
-                    ' A field that fails to read or format raises the error to the caller.
-                    Dim campo As LayoutRegistro = CType(itemLayoutRegistroInfo.GetValue(registros, Nothing), LayoutRegistro)
-                    itemlayout = Me.formataCampo(campo)
-                    ' Drops the Sequencia prefix. For example, Sequencia 7, value "AB"
-                    ' and Tamanho 4 give "07AB  ", and "AB  " is added.
-                    arrayList.Add(itemlayout.Substring(campo.Sequencia.ToString.PadLeft(2, "0"c).Length))
-                Catch ex As Exception
-                    Throw
-                End Try
-            Next
-
-            linhaArquivo = ""
-            ' Gerando a linha sem delimitador de acordo com os campos
-            For Each item As String In arrayList
-                linhaArquivo &= item
+            ' Gerando a linha sem delimitador de acordo com os campos. A field that fails to
+            ' format raises the error to the caller.
+            For Each campo As LayoutRegistro In campos
+                linhaArquivo &= Me.formataCampo(campo)
             Next
 
             linhaArquivo = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(linhaArquivo, 0)
@@ -127,7 +111,7 @@ Public MustInherit Class EstruturaBase
 
             End Select
 
-            Return layout.Sequencia.ToString.PadLeft(2, "0"c) & resulado
+            Return resulado
 
         Catch ex As Exception
 
@@ -209,7 +193,7 @@ Public MustInherit Class EstruturaBase
             If numero.Length > tamanho Then
                 Throw New ArgumentOutOfRangeException("valor")
             End If
-            Return numero.PadLeft(tamanho, "0"c).Substring(0, tamanho)
+            Return numero.PadLeft(tamanho, "0"c)
 
         Catch ex As Exception
 

@@ -25,8 +25,8 @@ Public Class LayoutRegistro
     Private tipoValue As TipoCampo
 
     Public Sub New(ByVal sequencia As Integer, ByVal nomeCampo As String, ByVal descricaoCampo As String, ByVal obrigatorio As Boolean, ByVal tamanho As Integer, ByVal quantidadeCasasDec As Integer, ByVal posicaoInicial As Integer, ByVal posicaoFinal As Integer, Optional ByVal tipo As TipoCampo = TipoCampo.Numerico)
-        ' Sequencia must stay within 0 to 99. It becomes a two-digit prefix that EstruturaBase
-        ' strips by length before joining fields.
+        ' Sequencia gives the field's place in the line: EstruturaBase joins the fields in its
+        ' order.
         sequenciaValue = sequencia
         nomeCampoValue = nomeCampo
         obrigatorioValue = obrigatorio
