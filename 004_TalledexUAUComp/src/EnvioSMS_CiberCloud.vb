@@ -126,13 +126,7 @@ Public Class EnvioSMS_CiberCloud
 
                             ' A failing group is recorded as an Erro entry, so the remaining
                             ' groups are still sent.
-                            Try
-                                msgRetorno = Enviar(info)
-                            Catch ex As Exception
-                                msgRetorno = New Mensagem
-                                msgRetorno.Descricao = ex.Message.ToString
-                                msgRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                            End Try
+                            msgRetorno = EnviarRegistrandoErro(info)
 
 
                             info.NumCelular_psms = ""
@@ -148,13 +142,7 @@ Public Class EnvioSMS_CiberCloud
                 ' recorded as an Erro entry, so the results of earlier groups are still returned.
                 If contador > 0 Then
                     info.NumCelular_psms = info.NumCelular_psms.Substring(0, info.NumCelular_psms.Length - 1)
-                    Try
-                        msgRetorno = Enviar(info)
-                    Catch ex As Exception
-                        msgRetorno = New Mensagem
-                        msgRetorno.Descricao = ex.Message.ToString
-                        msgRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                    End Try
+                    msgRetorno = EnviarRegistrandoErro(info)
                     msgRetornoList.Add(msgRetorno)
                 End If
 
@@ -176,13 +164,7 @@ Public Class EnvioSMS_CiberCloud
                         ' characters reach the gateway as given.
                         info.NumCelular_psms = info.NumCelular_psms.Replace("-", "").Replace(")", "").Replace("(", "").Replace(" ", "")
 
-                        Try
-                            msgRetorno = Enviar(info)
-                        Catch ex As Exception
-                            msgRetorno = New Mensagem
-                            msgRetorno.Descricao = ex.Message.ToString
-                            msgRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                        End Try
+                        msgRetorno = EnviarRegistrandoErro(info)
                         msgRetornoList.Add(msgRetorno)
 
                     End If
@@ -194,6 +176,18 @@ Public Class EnvioSMS_CiberCloud
         Catch ex As Exception
             Dim exException As New Exception("Falha ao enviar SMS. " & ex.Message & " - Erro Origem = " & ex.GetBaseException.Message)
             Throw exException
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sends one request. A failure is returned as an Erro entry carrying the exception
+    ''' message instead of being thrown.
+    ''' </summary>
+    Private Function EnviarRegistrandoErro(ByVal info As InfoUAUSMSInfo) As Mensagem
+        Try
+            Return Enviar(info)
+        Catch ex As Exception
+            Return New Mensagem(Enumeradores.TipoMensagem.Erro, ex.Message.ToString)
         End Try
     End Function
 

@@ -85,15 +85,7 @@ Public Class EnvioSMS_Sinch
                         If contador >= qteRegistrosMaximo Then
                             Dim num = listaNumeros.ToArray
                             'AQUI ENVIAR
-                            Try
-                                Dim envia = New EnviarSMSBase
-                                Dim infoEnvio = envia.EnviarSMS(infoUauSMS.Mensagem_psms, num, Me.ConfiguracaoSMSSinch)
-                                mensagemRetorno = DirectCast(Me, IEnvioSMS).TratarMensagemRetorno(Convert.ToInt32(infoEnvio.StatusCode))
-                            Catch ex As Exception
-                                mensagemRetorno = New Mensagem
-                                mensagemRetorno.Descricao = ex.Message.ToString
-                                mensagemRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                            End Try
+                            mensagemRetorno = EnviarLote(infoUauSMS.Mensagem_psms, num)
                             ' FIM ENVIAR
                             listaNumeros.Clear()
                             contador = 0
@@ -109,15 +101,7 @@ Public Class EnvioSMS_Sinch
                 If contador > 0 Then
                     Dim num = listaNumeros.ToArray
                     'AQUI ENVIAR
-                    Try
-                        Dim env = New EnviarSMSBase
-                        Dim infoEnv = env.EnviarSMS(infoUauSMS.Mensagem_psms, num, Me.ConfiguracaoSMSSinch)
-                        mensagemRetorno = DirectCast(Me, IEnvioSMS).TratarMensagemRetorno(Convert.ToInt32(infoEnv.StatusCode))
-                    Catch ex As Exception
-                        mensagemRetorno = New Mensagem
-                        mensagemRetorno.Descricao = ex.Message.ToString
-                        mensagemRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                    End Try
+                    mensagemRetorno = EnviarLote(infoUauSMS.Mensagem_psms, num)
                     ' FIM ENVIAR
                     ' Adiciona o resultado na lista do retorno
                     listaDeMensagensRetorno.Add(mensagemRetorno)
@@ -142,15 +126,7 @@ Public Class EnvioSMS_Sinch
                         ' must not already carry it.
                         Dim num() As String = {"55" & infoUauSMS.NumCelular_psms}
                         'AQUI ENVIAR
-                        Try
-                            Dim envia = New EnviarSMSBase
-                            Dim infoEnvio = envia.EnviarSMS(infoUauSMS.Mensagem_psms, num, Me.ConfiguracaoSMSSinch)
-                            mensagemRetorno = DirectCast(Me, IEnvioSMS).TratarMensagemRetorno(Convert.ToInt32(infoEnvio.StatusCode))
-                        Catch ex As Exception
-                            mensagemRetorno = New Mensagem
-                            mensagemRetorno.Descricao = ex.Message.ToString
-                            mensagemRetorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                        End Try
+                        mensagemRetorno = EnviarLote(infoUauSMS.Mensagem_psms, num)
                         ' FIM ENVIAR
                         ' Adiciona o resultado na lista do retorno
                         listaDeMensagensRetorno.Add(mensagemRetorno)
@@ -161,6 +137,20 @@ Public Class EnvioSMS_Sinch
 
         Catch ex As Exception
             Throw New Exception("Falha ao enviar SMS. " + ex.Message + " - Erro Origem = " + ex.GetBaseException.Message)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sends one text to a list of numbers. A failure is returned as an Erro entry carrying the
+    ''' exception message instead of being thrown.
+    ''' </summary>
+    Private Function EnviarLote(texto As String, numeros As String()) As Mensagem
+        Try
+            Dim envia = New EnviarSMSBase
+            Dim infoEnvio = envia.EnviarSMS(texto, numeros, Me.ConfiguracaoSMSSinch)
+            Return DirectCast(Me, IEnvioSMS).TratarMensagemRetorno(Convert.ToInt32(infoEnvio.StatusCode))
+        Catch ex As Exception
+            Return New Mensagem(Enumeradores.TipoMensagem.Erro, ex.Message.ToString)
         End Try
     End Function
 

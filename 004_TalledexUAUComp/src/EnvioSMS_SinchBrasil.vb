@@ -112,16 +112,7 @@ Public Class EnvioSMS_SinchBrasil
 
                             ' A failed batch is recorded as an Erro entry and the loop goes on
                             ' with the next numbers.
-                            Try
-                                Dim ObjjsonSinchBrasil = New EnviarSMSBase
-                                Dim objRetorno = ObjjsonSinchBrasil.EnviarSMS(infoUauSMS.Mensagem_psms, listaCell, ConfiguracaoSMSSinchBrasil)
-                                msg = TratarMensagemRetorno(Convert.ToInt32(objRetorno.StatusCode))
-
-                            Catch ex As Exception
-                                msg = New Mensagem
-                                msg.Descricao = ex.Message.ToString()
-                                msg.TipoMsg = Enumeradores.TipoMensagem.Erro
-                            End Try
+                            msg = EnviarLote(infoUauSMS.Mensagem_psms, listaCell)
 
                             ' Reset so the next batch starts empty and the final send below gets
                             ' only the leftover numbers.
@@ -140,16 +131,7 @@ Public Class EnvioSMS_SinchBrasil
 
                     Dim listaCell = listaCelular.ToArray()
 
-                    Try
-                        Dim ObjjsonSinchBrasil = New EnviarSMSBase
-                        Dim objRetorno = ObjjsonSinchBrasil.EnviarSMS(infoUauSMS.Mensagem_psms, listaCell, ConfiguracaoSMSSinchBrasil)
-                        msg = TratarMensagemRetorno(Convert.ToInt32(objRetorno.StatusCode))
-
-                    Catch ex As Exception
-                        msg = New Mensagem
-                        msg.Descricao = ex.Message.ToString()
-                        msg.TipoMsg = Enumeradores.TipoMensagem.Erro
-                    End Try
+                    msg = EnviarLote(infoUauSMS.Mensagem_psms, listaCell)
                     listaMsg.Add(msg)
                 End If
             Else
@@ -177,16 +159,7 @@ Public Class EnvioSMS_SinchBrasil
                         ' is added here because that overload does not add it.
                         Dim numeroCelular = New String() {"55" + infoUauSMS.NumCelular_psms}
 
-                        Try
-                            Dim ObjjsonSinchBrasil = New EnviarSMSBase
-                            Dim objRetorno = ObjjsonSinchBrasil.EnviarSMS(infoUauSMS.Mensagem_psms, numeroCelular, ConfiguracaoSMSSinchBrasil)
-                            msg = TratarMensagemRetorno(Convert.ToInt32(objRetorno.StatusCode))
-
-                        Catch ex As Exception
-                            msg = New Mensagem
-                            msg.Descricao = ex.Message.ToString()
-                            msg.TipoMsg = Enumeradores.TipoMensagem.Erro
-                        End Try
+                        msg = EnviarLote(infoUauSMS.Mensagem_psms, numeroCelular)
 
                         ' Rows with an empty "celular" are skipped and get no entry, so the list
                         ' can be shorter than the table.
@@ -205,6 +178,21 @@ Public Class EnvioSMS_SinchBrasil
         End Try
 
 
+    End Function
+
+    ''' <summary>
+    ''' Sends one text to a list of numbers. A failure is returned as an Erro entry carrying the
+    ''' exception message instead of being thrown.
+    ''' </summary>
+    Private Function EnviarLote(texto As String, numeros As String()) As Mensagem
+        Try
+            Dim ObjjsonSinchBrasil = New EnviarSMSBase
+            Dim objRetorno = ObjjsonSinchBrasil.EnviarSMS(texto, numeros, ConfiguracaoSMSSinchBrasil)
+            Return TratarMensagemRetorno(Convert.ToInt32(objRetorno.StatusCode))
+
+        Catch ex As Exception
+            Return New Mensagem(Enumeradores.TipoMensagem.Erro, ex.Message.ToString())
+        End Try
     End Function
 
     ''' <summary>
