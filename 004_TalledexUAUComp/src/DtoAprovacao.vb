@@ -1000,7 +1000,8 @@ Public Class DtoAprovacao
                 infoAprovacaoDepartamento.Sequencia_ApEmpDep = GerarProximoSequenciaAprovacao(infoAprovacaoDepartamento.Num_ApEmpDep)
                 InserirAprovacaoDepartamento(infoAprovacaoDepartamento)
             Else
-                If infoAprovacaoDepartamento.Sequencia_ApEmpDep <> -1 Then
+                ' With no row found there is no current sequence to move, so nothing is updated.
+                If infoAprovacaoDepartamento.Sequencia_ApEmpDep <> -1 AndAlso aproverEmpDest.RowCount > 0 Then
                     Dim sql As String = "UPDATE " & logAprovacaoDepartamentoDest.QuerySource & " Set Sequencia_ApEmpDep = " & infoAprovacaoDepartamento.Sequencia_ApEmpDep
                     sql &= " WHERE Num_ApEmpDep = " & infoAprovacaoDepartamento.Num_ApEmpDep
                     ' With no department code the UPDATE is not narrowed to one department of the
@@ -1009,13 +1010,7 @@ Public Class DtoAprovacao
                     If infoAprovacaoDepartamento.CodDep_ApEmpDep <> "" Then
                         sql &= " And CodDep_ApEmpDep = '" & infoAprovacaoDepartamento.CodDep_ApEmpDep.Replace("'", "''") & "'"
                     End If
-                    If aproverEmpDest.RowCount > 0 Then
-                        sql &= " And Sequencia_ApEmpDep = " & aproverEmpDest.Sequencia_ApEmpDep
-                    Else
-                        ' No row was found, so there is no current sequence to move and no row is
-                        ' changed.
-                        sql &= " And Sequencia_ApEmpDep = " & infoAprovacaoDepartamento.Sequencia_ApEmpDep
-                    End If
+                    sql &= " And Sequencia_ApEmpDep = " & aproverEmpDest.Sequencia_ApEmpDep
 
                     logAprovacaoDepartamentoDest.ExecuteSql(sql)
                 End If
