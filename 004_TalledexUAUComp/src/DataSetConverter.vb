@@ -37,7 +37,7 @@ Public Class DataSetConverter
 
             For Each [property] As PropertyInfo In list(0).GetType().GetProperties()
                 ' Each column is typed by the property getter's return type, unwrapped when nullable.
-                dtReturn.Columns.Add([property].Name, If(Nullable.GetUnderlyingType([property].GetGetMethod().ReturnType), [property].GetGetMethod().ReturnType))
+                dtReturn.Columns.Add([property].Name, TipoDaColuna([property].GetGetMethod().ReturnType))
             Next
 
             For Each item As T In list
@@ -87,7 +87,7 @@ Public Class DataSetConverter
 
             For Each [property] As PropertyInfo In kvp.GetType().GetProperties()
 
-                dtReturn.Columns.Add([property].Name, If(Nullable.GetUnderlyingType([property].GetGetMethod().ReturnType), [property].GetGetMethod().ReturnType))
+                dtReturn.Columns.Add([property].Name, TipoDaColuna([property].GetGetMethod().ReturnType))
 
             Next
 
@@ -203,11 +203,7 @@ Public Class DataSetConverter
     ''' that property (a nullable property as its underlying type).
     ''' </summary>
     Public Function CriarDataTableVazio(ByVal myType As Type) As DataTable
-        Dim dataTable As New DataTable(myType.Name)
-        For Each pro As System.Reflection.PropertyInfo In myType.GetProperties()
-            dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, If(Nullable.GetUnderlyingType(pro.PropertyType), pro.PropertyType)))
-        Next
-        Return dataTable
+        Return CriarDataTableVazio(myType, New List(Of String))
     End Function
 
     Public Function CriarDataTableVazio(ByVal myType As Type, ByVal autoIncrementCols As List(Of String)) As DataTable
@@ -216,10 +212,17 @@ Public Class DataSetConverter
             ' Properties named in autoIncrementCols are left out, compared without regard to case.
             ' An empty list keeps every property.
             If autoIncrementCols.Count <= 0 OrElse Not (autoIncrementCols.Any(Function(col) col.ToUpper() = pro.Name.ToUpper())) Then
-                dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, If(Nullable.GetUnderlyingType(pro.PropertyType), pro.PropertyType)))
+                dataTable.Columns.Add(New System.Data.DataColumn(pro.Name, TipoDaColuna(pro.PropertyType)))
             End If
         Next
         Return dataTable
+    End Function
+
+    ''' <summary>
+    ''' The column type for a property type: a nullable type becomes its underlying type.
+    ''' </summary>
+    Private Shared Function TipoDaColuna(ByVal tipo As Type) As Type
+        Return If(Nullable.GetUnderlyingType(tipo), tipo)
     End Function
 
 End Class
