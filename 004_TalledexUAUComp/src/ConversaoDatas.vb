@@ -53,11 +53,12 @@ Public Class ConversaoDatas
             ' 1.99999999 gives "2:00", not "1:60".
             valor = FormatNumber(valor, 4)
 
-            int_Horas = CInt(Fix(Math.Round(valor * 60) / 60))
+            Dim minutosArredondados As Double = Math.Round(valor * 60)
+            int_Horas = CInt(Fix(minutosArredondados / 60))
             str_Horas = int_Horas
             ' Fraction times 60, rounded and padded to two digits: 8.7 gives "8:42", 2.05 gives
             ' "2:03"; hours are not padded.
-            str_Minutos = Format(Math.Truncate(Math.Round(valor * 60) - int_Horas * 60), "00")
+            str_Minutos = Format(minutosArredondados - int_Horas * 60, "00")
 
             ConverterDoubleParaTimeString = dblNegativo & str_Horas & ":" & str_Minutos
 
@@ -350,7 +351,8 @@ Public Class ConversaoDatas
             Else
                 ' From 60 minutes up, hours come from dividing by 60 and the remainder gives the
                 ' minutes: 120 gives "00200" with TipoConversao 0.
-                CVTemp = Format(Fix(CDbl(Tempo) / 60), If(TipoConversao = 0, "000", "00")) & Format(CInt(CStr(CDbl(Tempo) - (Fix(CDbl(Tempo) / 60) * 60))), "00")
+                Dim horasInteiras As Double = Fix(CDbl(Tempo) / 60)
+                CVTemp = Format(horasInteiras, If(TipoConversao = 0, "000", "00")) & Format(CInt(CStr(CDbl(Tempo) - (horasInteiras * 60))), "00")
             End If
         End If
 
