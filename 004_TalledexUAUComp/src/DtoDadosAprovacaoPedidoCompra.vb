@@ -874,8 +874,9 @@ Imports UAUADODB
             trans.BeginTransaction()
 
             ' The validation above ran before BeginTransaction, so its reads are outside the
-            ' transaction. From here on, every path ends in Commit or Rollback.
-            If ret.Sucesso And (flagPedidoConfirmado <> EnumFlagPedido.Confirmado) Then
+            ' transaction. From here on, every path ends in Commit or Rollback. A failed
+            ' validation of an unconfirmed item has already returned above.
+            If flagPedidoConfirmado <> EnumFlagPedido.Confirmado Then
                 listaAprovacoesPedMat = PrepararListaDeAprovacoesDoUsuario(dadosAprovacao)
 
                 For Each aprovacao As AprovacaoPedMatInfo In listaAprovacoesPedMat
