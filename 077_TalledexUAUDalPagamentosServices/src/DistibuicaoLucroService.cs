@@ -268,8 +268,8 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
         /// statusPagamento 2 means "any status": for any other value the partner status must equal
         /// it. An empty socioTipo list means "any partner". Otherwise each entry must be a key in
         /// the form "0|&lt;company&gt;" for a company partner or "1|&lt;person&gt;" for a person
-        /// partner, matching ChaveSocio as it is built here. DISTINCT is needed because both
-        /// partner joins multiply the rows of each generated distribution.
+        /// partner, matching ChaveSocio as it is built here. DISTINCT is needed because the
+        /// partner join multiplies the rows of each generated distribution.
         /// </summary>
         public IEnumerable<IDistribuicaoLucroGerada> ConsultarDistribuicaoLucroGeradaComFiltroSocio(int tipoContrato, List<short> empresas, List<string> socioTipo, byte statusPagamento)
         {
@@ -278,7 +278,6 @@ namespace Talledex.UAU.Dal.Pagamentos.Services
                     "SELECT DISTINCT DistribuicaoLucroGerada.* "
                     + "FROM DistribuicaoLucroGerada "
                     + "INNER JOIN DistribuicaoLucro ON Id_dl = Iddl_dlg "
-                    + "INNER JOIN DistribuicaoLucroGeradaSocio ON Iddlg_dlgs = Id_dlg "
                     + "INNER JOIN "
                         + "( "
                         + "SELECT "
