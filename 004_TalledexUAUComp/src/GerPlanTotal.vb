@@ -1121,13 +1121,11 @@ Imports Talledex.UAU.Repositorio
 
                 .Where.Empresa_plt.Value = Empresa
                 .Where.Obra_plt.Value = obra
-                ' The list goes in as given: each comma-separated pair becomes its own IN value.
+                ' ContProd goes in as given: each comma-separated pair becomes its own IN value.
                 ' Example: "10|1,10|2" gives "10|1" and "10|2".
-                Dim obras_prods = ContProd
-
                 ' The expression builds the same form from the row. Example: contract 10 and
                 ' product 2 give "10|2".
-                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "CAST(Contrato_plt AS VARCHAR(10)) + '|' + CAST(Prod_plt AS VARCHAR(10))", SqlDbType.Text, WhereParameter.Operand.IsIn, obras_prods)
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "CAST(Contrato_plt AS VARCHAR(10)) + '|' + CAST(Prod_plt AS VARCHAR(10))", SqlDbType.Text, WhereParameter.Operand.IsIn, ContProd)
 
 
                 ' A null TipoControle counts as 0, meaning not controlled.
@@ -1442,12 +1440,12 @@ Imports Talledex.UAU.Repositorio
             End If
 
             'Não permitir inferior ao total mês a mês
+            ' With no structure rows the SUM is DBNull, which ValC turns into 0.
             Dim somaQtdeDistribuidaEstrutura As Double = 0
-            Dim somaCompute As Object = ConsultarEstruturaPlanPorServico(info.Empresa_ept, info.Obra_ept,
+            somaQtdeDistribuidaEstrutura = ValC(ConsultarEstruturaPlanPorServico(info.Empresa_ept, info.Obra_ept,
                                                                                           info.Prod_ept, info.Contrato_ept,
                                                                                           info.Item_ept, info.Serv_ept,
-                                                                                          info.Sequencia_ept).GetDataSet().Tables(0).Compute("SUM(Qtde_ep)", "")
-            If Not IsDBNull(somaCompute) Then somaQtdeDistribuidaEstrutura = CDbl(somaCompute)
+                                                                                          info.Sequencia_ept).GetDataSet().Tables(0).Compute("SUM(Qtde_ep)", ""))
 
             ' Example: monthly rows for this sequence adding up to 80 reject any new quantity
             ' below 80.
