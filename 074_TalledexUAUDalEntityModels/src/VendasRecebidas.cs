@@ -234,6 +234,11 @@ namespace Talledex.UAU.Dal.Entity.Models
         public override bool Equals(object obj) => Equals(obj as IVendasRecebidas);
 
         /// <summary>
+        /// Read once: the property list of the class never changes at run time.
+        /// </summary>
+        private static readonly System.Reflection.PropertyInfo[] properties = typeof(VendasRecebidas).GetProperties();
+
+        /// <summary>
         /// Two records count as equal when their GetHashCode results match and, when both are
         /// VendasRecebidas, every property value matches as well. Because every field
         /// below is hashed, equality depends on all columns, not on a key.
@@ -252,7 +257,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             var v = other as VendasRecebidas;
             if (v == null) return true;
 
-            foreach (var p in typeof(VendasRecebidas).GetProperties())
+            foreach (var p in properties)
                 if (!object.Equals(p.GetValue(this, null), p.GetValue(v, null))) return false;
 
             return true;
