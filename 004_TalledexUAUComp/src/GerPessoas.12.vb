@@ -109,27 +109,17 @@ Partial Public Class GerPessoas
             If ResultadoInserir.Sucesso Then
                 Dim objPessoas As DAL.BusinessEntity = ConsultarDadosPessoaRnePorPesFis(oPesRNE.CodPes_Rne)
 
-                ' RowCount is read from the same lookup for both checks, so at most one of insert
-                ' or update runs.
-                If objPessoas.RowCount = 0 Then
-                    ' Inserting needs the Inclusao permission on GECLI, while updating needs
-                    ' Alteracao.
-                    retorno = objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", EnumPermissaoUAU.Inclusao)
-                    If retorno.TemPermissao Then
-                        InserirPessoasRNE(oPesRNE)
-                    Else
-                        ResultadoInserir.AddMensagem(retorno.MensValidacao)
-                        ResultadoInserir.Sucesso = False
-                    End If
-                End If
-                If objPessoas.RowCount > 0 Then
-                    retorno = objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", EnumPermissaoUAU.Alteracao)
-                    If retorno.TemPermissao Then
-                        AlterarPessoasRNE(oPesRNE)
-                    Else
-                        ResultadoInserir.AddMensagem(retorno.MensValidacao)
-                        ResultadoInserir.Sucesso = False
-                    End If
+                ' No RNE row yet means an insert, which needs the Inclusao permission on GECLI; an
+                ' existing row means an update, which needs Alteracao. Only one of them runs.
+                Dim inserir As Boolean = objPessoas.RowCount = 0
+                retorno = objPermissao.UsuarioPossuiPermissao(usuarioLogado, "GECLI", If(inserir, EnumPermissaoUAU.Inclusao, EnumPermissaoUAU.Alteracao))
+                If Not retorno.TemPermissao Then
+                    ResultadoInserir.AddMensagem(retorno.MensValidacao)
+                    ResultadoInserir.Sucesso = False
+                ElseIf inserir Then
+                    InserirPessoasRNE(oPesRNE)
+                Else
+                    AlterarPessoasRNE(oPesRNE)
                 End If
             End If
 
