@@ -205,7 +205,6 @@ Partial Public Class GerManutencaoPat
             ' is written, so a recalculation that totals zero also removes them.
             If Alterar Then
                 ExcluirDescAcrescVinculadosSimulacao(CodigoEmpresa, NumeroCotacao, NumeroSimulacao, CodigoFornecedor)
-                Alterar = False
             End If
             ' With no rows, or with discounts that add up to zero, nothing is written and the
             ' untouched consistency result is returned.
@@ -213,22 +212,10 @@ Partial Public Class GerManutencaoPat
                 Return resultadoConsistencia
             End If
             If Infos IsNot Nothing AndAlso Infos.Count > 0 Then
-                Dim Repositorio As DescAcrManutencao
-
-
                 For Each Info As DescAcrManutencaoInfo In Infos
-                    Info.NumSeq_DescAcrMnt = IIf(Alterar, -1, 0)
-                    Repositorio = ConsultarDescAcrescManut(Info, True, True)
-
-                    ' The simulation's old discounts were already deleted before the loop and
-                    ' Alterar was cleared, so this deletion does not run and cannot wipe rows
-                    ' this loop has just written.
-                    If Alterar AndAlso Repositorio IsNot Nothing AndAlso Repositorio.DefaultView.RecordCount > 0 Then
-                        ExcluirDescAcrescVinculadosSimulacao(CodigoEmpresa, NumeroCotacao, NumeroSimulacao, CodigoFornecedor)
-                        Alterar = False
-                    End If
-                    ' The sequence is reset to 0 before writing whatever value was used for
-                    ' the lookup, so every discount is recorded as a new entry.
+                    ' The simulation's old discounts were already deleted before the loop, so
+                    ' nothing here can wipe rows this loop has just written. The sequence is
+                    ' set to 0, so every discount is recorded as a new entry.
                     Info.NumSeq_DescAcrMnt = 0
                     GravarDescAcrescManut(Info, resultado)
 
