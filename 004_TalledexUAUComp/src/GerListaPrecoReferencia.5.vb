@@ -386,7 +386,6 @@ Partial Public Class GerListaPrecoReferencia
 
                     'Pesquisar o fornecedor.
                     lstFornecedoresItens = ConsultarListaPrecoReferenciaFornPorChave(ItensListaPreco.CodForn_ilprf, numerolista).GetToList(Of ListaPrecoReferFornInfo)
-                    lstItensFornecedor = ConsultarItensFornecedorListaPrecoReferencia(numerolista, ItensListaPreco.CodForn_ilprf, False, "'" & ItensListaPreco.CodIns_ilprf & "'", -1).GetToList(Of ItensListaPrecoReferFornInfo)
 
                     blnTemMensagemFornec = False
 
@@ -398,8 +397,8 @@ Partial Public Class GerListaPrecoReferencia
                         MensagemPorFornecedor.AppendLine(String.Format("{0}Data término deve ser informada.", CampoObrigatorio))
                     End If
 
-                    ' This call runs once per supplier with mode 0. The per-item call below uses
-                    ' mode 1 with the same lists.
+                    ' This call runs once per supplier with mode 0, which reads only the supplier
+                    ' list. The item list is loaded per row below for the mode 1 call.
                     ResultPorItem = ValidaCamposObrigatoriosPorFornItem(numerolista, lstCamposObrigatorios, lstFornecedoresItens, lstItensFornecedor, 0)
 
                     If Not ResultPorItem.Sucesso Then
