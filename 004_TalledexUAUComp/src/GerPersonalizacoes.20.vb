@@ -52,9 +52,11 @@ Partial Public Class GerPersonalizacoes
 
                 unidadesSelecionadas = unidadeSelecionada.GetToList(Of UnidadeDetalheInfo)()
 
-                If unidadeExistente.RowCount > 0 AndAlso unidadeExistente.GetToList(Of UnidadeDetalheInfo)().Any(Function(unid) unid.Prod_udt = produtoSelecionado) Then
-
+                If unidadeExistente.RowCount > 0 Then
                     unidadesExistentes = unidadeExistente.GetToList(Of UnidadeDetalheInfo)()
+                End If
+
+                If unidadesExistentes.Any(Function(unid) unid.Prod_udt = produtoSelecionado) Then
 
                     'Trazendo as unidades físicas de selecionada e de existentes
                     unidadeSelFisica.AddRange(unidadesSelecionadas.Where(Function(unid) CBolI(unid.IndFisica_udt) AndAlso unid.Prod_udt = produtoSelecionado).Select(Function(unid) unid))
