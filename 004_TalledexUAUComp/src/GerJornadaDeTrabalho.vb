@@ -1717,19 +1717,15 @@ Public Class GerJornadaDeTrabalho
             'Verifica se existe o objeto com informações somente se tiver o registro nele.
             If Not IsNothing(ultimoHistoricoJornadaTrabalhoEmpInfo) Then
 
-                'Corrige o registro do histórico se a data do último histórico não for no mesmo mês do passado como parâmetro.
-                If (infoHistoricoNovo.DataInicio_HJornTrabEmp.Year * 12 + infoHistoricoNovo.DataInicio_HJornTrabEmp.Month) <> (ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Year * 12 + ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Month) Then
+                'Corrige o registro do histórico somente se o mês/ano do passado como parâmetro for posterior ao do último histórico.
+                If DateDiff(DateInterval.Month, ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp, infoHistoricoNovo.DataInicio_HJornTrabEmp) > 0 Then
+                    ' Já se existir um regime de trabalho anterior, ARRUMAR o mesmo
+                    ' com a data de término um mês antes da nova data de início para não ter choque nas informações
+                    ' quando o relatório fizer a leitura das datas.
+                    ultimoHistoricoJornadaTrabalhoEmpInfo.DataTermino_HJornTrabEmp = DateAdd(DateInterval.Month, -1, infoHistoricoNovo.DataInicio_HJornTrabEmp)
 
-                    'Pergunta se é maior e somente entra se for.
-                    If (infoHistoricoNovo.DataInicio_HJornTrabEmp.Year * 12 + infoHistoricoNovo.DataInicio_HJornTrabEmp.Month) > (ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Year * 12 + ultimoHistoricoJornadaTrabalhoEmpInfo.DataInicio_HJornTrabEmp.Month) Then
-                        ' Já se existir um regime de trabalho anterior, ARRUMAR o mesmo
-                        ' com a data de término um mês antes da nova data de início para não ter choque nas informações
-                        ' quando o relatório fizer a leitura das datas.
-                        ultimoHistoricoJornadaTrabalhoEmpInfo.DataTermino_HJornTrabEmp = DateAdd(DateInterval.Month, -1, infoHistoricoNovo.DataInicio_HJornTrabEmp)
-
-                        ' Salva o histórico anterior.
-                        AlterarHistoricoJornadaDeTrabalhoEmp(ultimoHistoricoJornadaTrabalhoEmpInfo)
-                    End If
+                    ' Salva o histórico anterior.
+                    AlterarHistoricoJornadaDeTrabalhoEmp(ultimoHistoricoJornadaTrabalhoEmpInfo)
                 End If
 
             End If
