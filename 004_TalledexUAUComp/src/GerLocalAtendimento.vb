@@ -358,27 +358,6 @@ Public Class GerLocalAtendimento
     End Sub
 
     ''' <summary>
-    ''' Retorna o valor do status do Local de Atendimento.
-    ''' </summary>
-    ''' <param name="AtInat_Lca">Status gravado no banco.</param>
-    ''' <returns>Valor do status (Ativo ou Inativo).</returns>
-    Private Function RetornaValorStatusLocalAtendimento(ByVal AtInat_Lca As Boolean) As Byte
-
-        Try
-            Select Case AtInat_Lca
-                Case EnumStatusLocalAtendimento.Ativo
-                    Return EnumStatusLocalAtendimento.Ativo
-
-                Case EnumStatusLocalAtendimento.Inativo
-                    Return EnumStatusLocalAtendimento.Inativo
-
-            End Select
-        Catch ex As Exception
-            Throw ex
-        End Try
-    End Function
-
-    ''' <summary>
     ''' Retorna mensagem de consistência para o Local de Atendimento.
     ''' </summary>
     ''' <param name="Num_Lca">Identificador da Local de Atendimento</param>
