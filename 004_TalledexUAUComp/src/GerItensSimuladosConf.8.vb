@@ -83,6 +83,7 @@ Partial Public Class GerItensSimuladosConf
 
         Dim itens As New ItensReaproveitamentoCompra
         Dim mensagem As New StringBuilder
+        Dim pedidosAdicionados As New HashSet(Of Integer)
 
         Try
 
@@ -96,8 +97,8 @@ Partial Public Class GerItensSimuladosConf
             Do While Not itensReaproveitado.DefaultView.EOF
 
                 ' The query can return the same order more than once, so an order number already
-                ' present in the text built so far is not added again.
-                If Not mensagem.ToString.Contains(String.Format("Número pedido: {0}{1}", itensReaproveitado.NumPedido_irc, Environment.NewLine)) Then
+                ' listed is not added again.
+                If pedidosAdicionados.Add(itensReaproveitado.NumPedido_irc) Then
                     mensagem.AppendLine(String.Format("Número pedido: {0}", itensReaproveitado.NumPedido_irc))
                 End If
 
