@@ -528,15 +528,6 @@ Partial Public Class GerAprovacao
                     Return aprovEmpresa
                 End If
 
-                objAprovObra = objAprovObra.ConsultarObraAprovacoesPorChave(empresa, obra)
-
-                If objAprovObra.RowCount > 0 Then
-                    If MetodosGerais.Dbl(objAprovObra.NumAprovItemExtrapolado_oa) > 0 Then
-                        'Caso tenha numero de aprovação da faixa na obra
-                        Return New AprovEmpresa
-                    End If
-                End If
-
                 cfgEmpresa = cfgUAU.ConsultarConfigEmpresaPorChave(empresa, 0, "WAprovacaoPedidoExtrapolado", 0)
 
                 If cfgEmpresa.RowCount > 0 Then
