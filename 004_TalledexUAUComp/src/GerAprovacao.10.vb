@@ -93,19 +93,6 @@ Partial Public Class GerAprovacao
                        ON  Simulacoes.Empresa_sml = SimulacoesConf.Empresa_Smlc
                        AND Simulacoes.Numero_Sml = SimulacoesConf.Numero_Smlc
                        AND Simulacoes.NumCot_sml = SimulacoesConf.Numcot_Smlc
-                  OUTER APPLY (
-		                SELECT i.Empresa_sim, i.cotacao_sim, i.Condicao_Sim, i.CodForn_Sim 
-		                FROM itenssimulados i 
-		                WHERE i.cotacao_sim = Simulacoes.NumCot_sml
-		                AND i.NumSimu_sim = Simulacoes.Numero_Sml
-		                AND i.Empresa_sim = Simulacoes.Empresa_sml
-		                UNION 
-		                SELECT i.Empresa_SimServ, i.Cotacao_SimServ, i.Condicao_SimServ, i.CodForn_SimServ 
-		                FROM ItensSimuladosServ i 
-		                WHERE i.Cotacao_SimServ = Simulacoes.NumCot_sml
-		                AND i.NumSimu_SimServ = Simulacoes.Numero_Sml
-		                AND i.Empresa_SimServ = Simulacoes.Empresa_sml
-	                ) itenssimulados
                   OUTER APPLY (SELECT
 						            ROUND(ISNULL(SUM(Valor_trans), 0), 2) AS ValorTransporte
 					            FROM Transporte
