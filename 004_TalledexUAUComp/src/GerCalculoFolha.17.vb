@@ -139,7 +139,6 @@ Partial Public Class GerCalculoFolha
                     .AppendLine(String.Format("        INNER JOIN( SELECT * FROM Fn_ListEmpObr('{0}',',')) AS EmpObr", empObras.Replace("'", "''")))
                     .AppendLine("                 ON CapRhEmpresa.Empresa_CapEmp = EmpObr.Empresa")
                     .AppendLine("                AND CapRhEmpresa.Obra_CapEmp    = EmpObr.Obra")
-                    .AppendLine(String.Format("               AND {0} = CapRHEmpresa.DataFolha_CapEmp", IIf(buscarPorDtPrevistaPgto, "dataPrevistaPgtoLiquidoMesAno", "DataSefip")))
                 End If
                 .AppendLine("     WHERE TabResultado.NumRecibo NOT IN(5, 8)")
 
