@@ -437,8 +437,8 @@ Partial Public Class GerBoletoOffLine
                 End If
 
 
-                ' This is captured after the history reset, so it holds the historical due
-                ' date when history exists.
+                ' These are captured after the history reset, so they hold the historical due
+                ' date and value when history exists.
                 Dim DataVencAnterior As Date = BoletoInfo.DataVenc_bol
                 Dim ValDocOriginal As Double = BoletoInfo.ValDoc_Bol
 
@@ -457,17 +457,9 @@ Partial Public Class GerBoletoOffLine
                 BoletoInfo.DataAlt_Bol = CDate(DataAlteracao)
                 Boleto.Alter(BoletoInfo)
 
-                Dim ValDocAnterior As Double
-                'variavel declarada para salvar o ValDoc de um boleto que já possui informação sobre historico de um mesmo boleto (altera mais de uma vez)
-                If BoletoHistorico.DefaultView.RecordCount > 0 Then
-                    ValDocAnterior = BoletoHistorico.ValDocHist_bhist
-                Else
-                    ValDocAnterior = ValDocOriginal
-                End If
-
                 'metodo alterado para salvar no historico as informações do boleto a ser alterado. Estava salvando o que será alterado.
                 'Condição para salvar historico só se for a primeira vez que entra na fila. Contas que foram alteradas mais de uma vez são ignoradas.
-                SalvarHistoricoBoleto(SeuNumero, Banco, DataAlteracao, CStr(DataVencAnterior), ValDocAnterior)
+                SalvarHistoricoBoleto(SeuNumero, Banco, DataAlteracao, CStr(DataVencAnterior), ValDocOriginal)
             End If
 
         Catch ex As Exception
