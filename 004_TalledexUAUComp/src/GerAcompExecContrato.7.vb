@@ -58,10 +58,11 @@ ByVal QtdDigitada As Double) As ResultadoExecucao
 
                     If rstResult.RecordCount > 0 Then
 
-                        ' With no earlier records, the typed quantity alone must not exceed 1.
-                        If rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value.Equals(DBNull.Value) AndAlso QtdDigitada <= 1 Then
-                            resultadoExec.Sucesso = True
-                        ElseIf Not rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value.Equals(DBNull.Value) AndAlso (rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value + QtdDigitada) <= 1 Then
+                        ' With no earlier records the sum is NULL, which Dbl reads as 0, so the typed
+                        ' quantity alone must not exceed 1.
+                        Dim qtdeAcompanhada As Double = MetodosGerais.Dbl(rstResult.Fields(AcServico.ColumnNames.Qtde_acs).Value)
+
+                        If qtdeAcompanhada + QtdDigitada <= 1 Then
                             resultadoExec.Sucesso = True
                         Else
                             resultadoExec.Sucesso = False
