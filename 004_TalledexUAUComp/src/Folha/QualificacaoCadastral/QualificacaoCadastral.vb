@@ -120,7 +120,7 @@ Public Class QualificacaoCadastral
                 ' with the return errors that are appended below.
                 SetValues()
                 Dim MSG As Object = String.Format("Qualificação pendente não encontrada para funcionário: Nome: {0} - CPF: {1} ", _NomeFuncionario, _CPF)
-                If Not IsNothing(retornoArquivo) AndAlso Not retornoArquivo.Sucesso Then
+                If Not _RegistroValido Then
                     MSG = MSG & vbCrLf & "Outros erros encontrados: " & vbCrLf & _MensagemErro
                 End If
                 _MensagemErro = CStr(MSG)
