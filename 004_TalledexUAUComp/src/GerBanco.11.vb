@@ -30,9 +30,8 @@ Partial Public Class GerBanco
             End If
         Else
 
-            ' Trim removes spaces around the code, so "AA " still matches "AA". The comparison
-            ' above trims the value as well.
-            Select Case Trim(strErro)
+            ' The code was trimmed above, so "AA " still matches "AA".
+            Select Case strErro
                 Case "01"
                     strTexto = "01 - Insuficiência de Fundos - Débito Não Efetuado"
                 Case "02"
@@ -171,11 +170,11 @@ Partial Public Class GerBanco
                     strTexto = "YF - Alegação já Informada"
                 ' Unknown codes end here.
                 Case Else
-                    ' The trimmed input is echoed so staff can see the unmapped code, e.g. "ZZ "
+                    ' The input, trimmed above, is echoed so staff can see the unmapped code, e.g. "ZZ "
                     ' gives "ZZ - Ocorrência não encontrada". Trim turns Nothing into an empty
                     ' string, so a missing code gives " - Ocorrência não encontrada" without an
                     ' exception.
-                    strTexto = Trim(strErro) + " - Ocorrência não encontrada"
+                    strTexto = strErro + " - Ocorrência não encontrada"
             End Select
         End If
 
