@@ -13,12 +13,10 @@ Partial Public Class GerAnexo
     Public Function GravarComentarioAnexo(ByVal Chave As String, ByVal Parametros As String, ByVal Comentario As String, ByVal Usuario As String, Optional ByVal TipoComentario As String = Nothing, Optional ByVal tipoSelecaoComent As Comp.GerAnexo.TipoSelecaoComentario = GerAnexo.TipoSelecaoComentario.Usuario, Optional ByVal usrGrp As String = Nothing) As ResultadoExecucao
         Dim objAnexo As New GerAnexo
         Dim objVenda As New GerVenda
-        Dim objContrato As New GerContratos
         Dim objPessoa As New GerPessoas
         Dim resultado As New ResultadoExecucao
         Dim comen As String
         Dim objUsuario As New GerUsuarios
-        Dim objProposta As New GerPropostaVenda
 
         Dim camposChave = Split(Parametros.Replace(" ", ""), ",")
 
@@ -141,7 +139,7 @@ Partial Public Class GerAnexo
                                     If objUsuario.VerificarSeUsuarioExiste(Usuario) Then
                                         comen = UCase("PROPOSTAVENDA " & camposChave.GetValue(0))
                                         objAnexo.InserirComentario(IIf(IsNothing(TipoComentario), GerAnexo.TipoComentario.Interna, TipoComentario), comen.ToUpper(), Comentario, Date.Now, Usuario.ToUpper(), objPropostaVenda.GetColumn("Empresa_pven"), Nothing, tipoSelecaoComent, usrGrp)
-                                        objProposta.AtualizarAnexosProposta(camposChave.getValue(0))
+                                        objProp.AtualizarAnexosProposta(camposChave.getValue(0))
                                         resultado.Sucesso = True
                                         resultado.AddMensagem("Gravação feita com sucesso!")
                                     Else
@@ -318,9 +316,6 @@ Partial Public Class GerAnexo
             resultado.Sucesso = False
             resultado.AddMensagem("Problema na Execução!")
             Return resultado
-        Finally
-            objContrato.Dispose()
-            objProposta.Dispose()
         End Try
     End Function
 
