@@ -143,7 +143,6 @@ Public Class GerAssinaturaDigital
             End Select
 
             RSMaster = BE.ExecuteSql(strSql.ToString())
-            Dim numEnvelope As Integer
             Dim NumExterno As String = ""
             Dim statusEnvelope As Integer
             Dim listaNumExterno As New System.Collections.Generic.List(Of String)
@@ -152,7 +151,6 @@ Public Class GerAssinaturaDigital
                 ' Every matching row is read, so the status of each linked envelope decides
                 ' cancellation. The DELETE below removes every matching row.
                 Do While Not RSMaster.EOF
-                    numEnvelope = CInt(RSMaster.Fields("NumEnv").Value)
                     NumExterno = CStr(RSMaster.Fields("NumExterno_env").Value)
                     statusEnvelope = CInt(RSMaster.Fields("Status_env").Value)
                     If Not listaNumExterno.Contains(NumExterno) Then listaNumExterno.Add(NumExterno)
