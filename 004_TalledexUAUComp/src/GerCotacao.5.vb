@@ -239,7 +239,7 @@ Partial Public Class GerCotacao
     Public Function ConsultarVerbaEmPedidoECotacao(TipoConsulta As Byte, TipoUtilizaPL As Byte, Empresa As Integer, Obra As String, ProdutoPl As Integer,
                                                    ContratoPl As Integer, ItemPl As String, ServicoPl As String, InsumoPl As String, MesPl As String) As DataTable
         Try
-            Dim ItemPedSI As Repo.ItemPedSI, ItemPedSI2 As Repo.ItemPedSI
+            Dim ItemPedSI As Repo.ItemPedSI
             Dim GerPedidos As GerPedidos
             Dim dtPedCot As DataTable
             Dim Quantidade As Double, ParcialPedido As Double, ValorVerba As Double
@@ -292,17 +292,8 @@ Partial Public Class GerCotacao
                     Else
 
 
-                        ' Quantity here is this row's own Qtde_pedsi. The order query under the same
-                        ' filters (TipoConsulta 1) only tells whether the order has any quantity.
-                        ItemPedSI2 = ConsultarPedidosPelaSi(1, TipoUtilizaPL, Empresa, Obra, ProdutoPl, ContratoPl, ItemPl, ServicoPl, InsumoPl, MesPl, ItemPedSI.DefaultView.Fields("NumPedido_pedsi").Value)
-
-                        If ItemPedSI2.DefaultView.RecordCount > 0 Then
-                            Quantidade = CDec(ItemPedSI.DefaultView.Fields("Qtde_pedsi").Value)
-                        Else
-                            ' An order with no summed quantity adds nothing to the total. In item
-                            ' mode it still produces a row worth 0.
-                            Quantidade = 0
-                        End If
+                        ' Quantity here is this row's own Qtde_pedsi.
+                        Quantidade = CDec(ItemPedSI.DefaultView.Fields("Qtde_pedsi").Value)
 
                         ' The item price is looked up by company and insumo only, not by site.
                         PrecoItemPed = GerPedidos.ConsultaPrecoItemDoPedido(Empresa, ItemPedSI.DefaultView.Fields("Insumo_temp").Value)
