@@ -232,6 +232,7 @@ Public Class GerEntrega
 
 				listaDadosItensEntrega = New List(Of ItensEntregaInfo)
 				Dim itensCotacao As New ItensCotacaoInfo
+				Dim cotacaoServico As Boolean = geradorCotacao.ValidarCotacaoServicoPorEmpresaCotacao(CShort(cotacao.Empresa_cot), CInt(cotacao.Num_cot))
 
 				While Not dadosItensCotacao.DefaultView.EOF
 					itensCotacao = CType(dadosItensCotacao.GetInfoDataCOM(itensCotacao.GetType), ItensCotacaoInfo)
@@ -247,7 +248,7 @@ Public Class GerEntrega
 						itemEntrega.CodForn_ItensEnt = codigoFornecedor
 						itemEntrega.Empresa_ItensEnt = itensCotacao.Empresa_item
 
-						If Not geradorCotacao.ValidarCotacaoServicoPorEmpresaCotacao(CShort(cotacao.Empresa_cot), CInt(cotacao.Num_cot)) Then
+						If Not cotacaoServico Then
 							itemEntrega.CodIns_ItensEnt = itensCotacao.CodIns_item
 						Else
 							itemEntrega.CodServ_ItensEnt = itensCotacao.CodIns_item
