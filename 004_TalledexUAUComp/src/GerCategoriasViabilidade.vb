@@ -314,7 +314,7 @@ Public Class GerCategoriasViabilidade
             repVincCategViab.Query.Load("AND")
             If repVincCategViab.RowCount > 0 Then
                 While Not repVincCategViab.DefaultView.EOF
-                    ExcluirVinculoCategViab(RetornarCategViabilidadeVinc(repVincCategViab.DefaultView.Fields("CodCatViab_vdv").Value, repVincCategViab.DefaultView.Fields("CategVinc_vdv").Value))
+                    ExcluirVinculoCategViab(repVincCategViab.GetInfoData)
                     repVincCategViab.DefaultView.MoveNext()
                 End While
             End If
