@@ -28,7 +28,7 @@ Partial Public Class GerEstoque
         Dim valDiferenca As Decimal = 0
         ' Holds the NumProc-InsumoProc key of the current row, which the next row's key is
         ' compared with.
-        Dim NumProcInsumo As String = ""
+        Dim NumProcInsumo As String
         Dim whereInsert As String = ""
         Dim StrInsert As String = ""
 
@@ -78,14 +78,9 @@ Partial Public Class GerEstoque
                     ' carried difference is reset at either point.
                     NumProcInsumo = comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value
                     comm.MoveNext()
-                    If comm.EOF Then
+                    If comm.EOF OrElse comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value <> NumProcInsumo Then
                         preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(preco + valDiferenca), 2))
                         valDiferenca = 0
-                    Else
-                        If comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value <> NumProcInsumo And Not String.IsNullOrEmpty(NumProcInsumo) Then
-                            preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(preco + valDiferenca), 2))
-                            valDiferenca = 0
-                        End If
                     End If
                     ' Returns to the current row, so the fields read below belong to it and not to
                     ' the row just looked at.
@@ -144,8 +139,6 @@ Partial Public Class GerEstoque
                 ' The statements run only after the whole recordset has been read. Each one is
                 ' sent separately.
                 listSqlAlterar.Add(StrInsert)
-
-                NumProcInsumo = comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value
 
                 comm.MoveNext()
             Loop
