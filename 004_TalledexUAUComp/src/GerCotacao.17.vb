@@ -457,10 +457,10 @@ Partial Public Class GerCotacao
             ' when rows were loaded.
             If _cotacao.RowCount > 0 Then
                 _cotacao.DefaultView.MoveFirst()
-            End If
 
-            ' Drops the trailing comma when rows were added. An empty list stays empty.
-            If _cotacao.RowCount > 0 AndAlso listaItensCotPrecoMeta <> "" Then listaItensCotPrecoMeta = Mid(listaItensCotPrecoMeta, 1, Len(listaItensCotPrecoMeta) - 1)
+                ' Drops the trailing comma when rows were added. An empty list stays empty.
+                If listaItensCotPrecoMeta <> "" Then listaItensCotPrecoMeta = Mid(listaItensCotPrecoMeta, 1, Len(listaItensCotPrecoMeta) - 1)
+            End If
 
             Return _cotacao
 
