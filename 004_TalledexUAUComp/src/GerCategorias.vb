@@ -575,15 +575,15 @@ Public Class GerCategorias
             Dim strErro As String = ""
 
             For Each itemitemPedido As ItemPedidoValidacao In listaItemPedido
-                Dim falhou As Boolean = False
+                Dim errosItem As String = ""
                 For Each insPlanejado As VinculoSi In itemitemPedido.ListaSiVinculada
                     strErro = validarCategorias(codEmpresa, codObra, insPlanejado.Categoria_Pl, itemitemPedido.InsumoItemPedido, insPlanejado.InsumoPl)
 
                     If strErro <> "" Then
+                        errosItem &= strErro
                         itemitemPedido.ResultadoValidacao = False
-                        itemitemPedido.MensagemValidacao = If(falhou, itemitemPedido.MensagemValidacao & strErro, strErro)
-                        falhou = True
-                    ElseIf Not falhou Then
+                        itemitemPedido.MensagemValidacao = errosItem
+                    ElseIf errosItem = "" Then
                         itemitemPedido.ResultadoValidacao = True
                         itemitemPedido.MensagemValidacao = strErro
                     End If
