@@ -119,10 +119,11 @@ Partial Public Class GerComissao
             ' part takes the new value when that field is being changed and the current value
             ' otherwise.
             sqlControleComiss.Append(" SET NumDoc_Com = 'CTRLCOMISSAO ")
-            sqlControleComiss.Append(Replace(If(CamposAlteracao.Contains("Obra_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("Obra_ctrc")), ControleComiss.Obra_ctrc), "'", "''") & "-")
-            sqlControleComiss.Append(Replace(CStr(If(CamposAlteracao.Contains("NumVend_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumVend_ctrc")), ControleComiss.NumVend_ctrc)), "'", "''") & "-")
-            sqlControleComiss.Append(Replace(CStr(If(CamposAlteracao.Contains("NumComissao_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumComissao_ctrc")), ControleComiss.NumComissao_ctrc)), "'", "''") & "-")
-            sqlControleComiss.Append(Replace(CStr(If(CamposAlteracao.Contains("CodPes_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("CodPes_ctrc")), ControleComiss.CodPes_ctrc)), "'", "''"))
+            Dim chaveNovaComentario As String = If(CamposAlteracao.Contains("Obra_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("Obra_ctrc")), ControleComiss.Obra_ctrc) & "-" &
+                                                CStr(If(CamposAlteracao.Contains("NumVend_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumVend_ctrc")), ControleComiss.NumVend_ctrc)) & "-" &
+                                                CStr(If(CamposAlteracao.Contains("NumComissao_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("NumComissao_ctrc")), ControleComiss.NumComissao_ctrc)) & "-" &
+                                                CStr(If(CamposAlteracao.Contains("CodPes_ctrc"), ValorCampoASerAlterado.ElementAt(CamposAlteracao.IndexOf("CodPes_ctrc")), ControleComiss.CodPes_ctrc))
+            sqlControleComiss.Append(Replace(chaveNovaComentario, "'", "''"))
 
             sqlControleComiss.Append("'")
             ' The WHERE clause must use the old key, so this statement has to be built before the
