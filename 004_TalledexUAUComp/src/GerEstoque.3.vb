@@ -61,14 +61,16 @@ Partial Public Class GerEstoque
 
                     While Not fEstoque.DefaultView.EOF And qtdeEstoqueASerDescontada <> 0
 
+                        ' The part of the outstanding amount that this stock row absorbs.
+                        Dim qtdeAbsorvidaPeloEstoque As Double = Math.Max(qtdeEstoqueASerDescontada, -fEstoque.Qtde_Est)
+
                         'Remove as informações de Entrada no Estoque 
                         If fEstoque.Status_Est = 0 Then
 
                             ' Entries are reloaded for the whole item process each time a
-                            ' status-0 stock row is reached, using only the part of the
-                            ' outstanding amount that this stock row absorbs.
+                            ' status-0 stock row is reached.
                             entrada = ConsultarEntradaEstoquePorItemProcesso(infoItensProc.Itens_proc)
-                            qtdeEntradaEstoqueASerDescontada = Math.Max(qtdeEstoqueASerDescontada, -fEstoque.Qtde_Est)
+                            qtdeEntradaEstoqueASerDescontada = qtdeAbsorvidaPeloEstoque
 
                             'Devemos descontar as quantidades na tabela 
                             'de entrada
@@ -101,7 +103,7 @@ Partial Public Class GerEstoque
                             ' The newest delivery of each key comes first, so the latest
                             ' deliveries are cancelled before older ones.
                             historico.DefaultView.Sort = "Empresa_hen, Obra_hen, NumProc_hen, NumIns_hen, Entrega_hen DESC "
-                            qtdeHistoricoASerDescontada = Math.Max(qtdeEstoqueASerDescontada, -fEstoque.Qtde_Est)
+                            qtdeHistoricoASerDescontada = qtdeAbsorvidaPeloEstoque
 
                             While Not historico.DefaultView.EOF And qtdeHistoricoASerDescontada <> 0
 
