@@ -200,7 +200,7 @@ Partial Public Class GerCalculoFolha
 
         Try
             ' The floor salary is multiplied by numeroSalario, so 1412.00 × 2 gives 2824.00.
-            stSql.AppendLine(String.Format(System.Globalization.CultureInfo.InvariantCulture, "SELECT (PisoSal_parF * {0}) AS valorLimiteSalario FROM ParametroFolha", numeroSalario))
+            stSql.AppendLine(String.Format("SELECT (PisoSal_parF * {0}) AS valorLimiteSalario FROM ParametroFolha", MetodosGerais.FormatarValorMoedaBD(numeroSalario)))
             oParametroFolha.LoadFromSqlRepository(stSql.ToString())
 
             If oParametroFolha.RowCount > 0 Then
