@@ -424,16 +424,6 @@ Partial Public Class GerFinanceiro
             ' ### Como será gerado um processo por mês, na primeira entrada de cada mês ira somar o total com base em todas as parcelas do processo gerado. na segunda entrada ###
             ' ### de cada mês, será desconsiderado o total acumulado por mês e verificado como início da soma. Qtde de entradas por mês tem como base Qtd de (Processo gerado)   ###
             ' #######################################################################################################################################################################
-            valorParcelaAGravar = 0
-            For Each itemParcela In listaParcelas
-                ' Only the first grouped month that also appears in the maintenance list sets this
-                ' starting value. Each month check below replaces it with that month's own total.
-                If listaParcelasManutencao.FindAll(Function(x) x.DtPagParc_Proc.ToString("MM/yyyy") = itemParcela.DtPagParc_Proc.ToString("MM/yyyy")).Count > 0 Then
-                    valorParcelaAGravar = MetodosGerais.Dbl(itemParcela.ValorParc_Proc)
-                    Exit For
-                End If
-            Next
-
             ' #################################################
             ' ### Agrupando o valor total por mês da parcela ###
             ' #################################################
