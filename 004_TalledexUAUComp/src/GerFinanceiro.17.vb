@@ -290,15 +290,16 @@ Partial Public Class GerFinanceiro
             Next
 
             ' New numbers are first written negated so no later update matches a row already
-            ' moved; the sign is restored here once every row has been renumbered.
-            For Each parcela In listaParcelas
+            ' moved; the sign is restored here once every row has been renumbered. Every row now
+            ' sits under numParcela, so one statement per process is enough.
+            For Each processo In listaParcelas.Select(Function(x) New With {Key x.Empresa_proc, Key x.Obra_Proc, Key x.Num_Proc}).Distinct()
                 sql.AppendLine(String.Format(" UPDATE AcrescDesc_Proc SET Numero_Acd = -Numero_Acd
                                       WHERE Empresa_acd = {0} 
                                       AND Obra_acd = '{1}' 
                                       AND NumProc_acd = {2} 
                                       AND NumParc_acd = {3} 
                                       AND Numero_Acd < 0
-                                      AND Tipo_acd = 1 ", parcela.Empresa_proc, Replace(parcela.Obra_Proc, "'", "''"), parcela.Num_Proc, numParcela))
+                                      AND Tipo_acd = 1 ", processo.Empresa_proc, Replace(processo.Obra_Proc, "'", "''"), processo.Num_Proc, numParcela))
             Next
 
             If Not String.IsNullOrEmpty(sql.ToString) Then
