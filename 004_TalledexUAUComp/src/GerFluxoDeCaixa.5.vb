@@ -490,17 +490,9 @@ Partial Public Class GerFluxoDeCaixa
             If oConfig.PlanejamentoDespesa Then
                 stbSQL.AppendLine("     UNION ALL ")
                 stbJoinGeral.Clear()
-                If Condicao <> "" Then
-                    stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                    stbJoinGeral.AppendLine("")
-                    stbJoinGeral.AppendLine("    ON Empresa = Empresa_psi ")
-                    ' ISNULL lets rows with no bank or account match a filter entry of bank 0 and
-                    ' an empty account.
-                    stbJoinGeral.AppendLine("   AND Banco = ISNULL(Banco_psi, 0) ")
-                    stbJoinGeral.AppendLine("   AND Conta = ISNULL(Conta_psi, '') ")
-                Else
-                    stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_psi AS Empresa, ISNULL(Banco_psi, 0) AS Banco, ISNULL(Conta_psi, '') AS Conta) AS EmpBancoConta ")
-                End If
+                ' ISNULL lets rows with no bank or account match a filter entry of bank 0 and
+                ' an empty account.
+                stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_psi", "ISNULL(Banco_psi, 0)", "ISNULL(Conta_psi, '')"))
 
                 stbSQL.AppendLine(" SELECT Empresa, Banco, Conta, ")
 
@@ -534,15 +526,7 @@ Partial Public Class GerFluxoDeCaixa
             'INICIO - CONTAS A PAGAR INCORRIDO 
             stbSQL.AppendLine("     UNION ALL ")
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_proc ")
-                stbJoinGeral.AppendLine("   AND Banco = banContParc_proc ")
-                stbJoinGeral.AppendLine("   AND Conta = Conta_proc ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_proc AS Empresa, banContParc_proc AS Banco, Conta_proc AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_proc", "banContParc_proc", "Conta_proc"))
             stbSQL.AppendLine("     SELECT Empresa, Banco, Conta, ")
 
             If blnDetalhamento Then
@@ -570,15 +554,7 @@ Partial Public Class GerFluxoDeCaixa
             'INICIO - CONTAS A PAGAR CONTRATADO
             stbSQL.AppendLine("     UNION ALL ")
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_psi ")
-                stbJoinGeral.AppendLine("   AND Banco = ISNULL(Banco_psi, 0) ")
-                stbJoinGeral.AppendLine("   AND Conta = ISNULL(Conta_psi, '') ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_psi AS Empresa, ISNULL(Banco_psi, 0) AS Banco, ISNULL(Conta_psi, '') AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_psi", "ISNULL(Banco_psi, 0)", "ISNULL(Conta_psi, '')"))
 
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta, ")
             If blnDetalhamento Then
@@ -606,15 +582,7 @@ Partial Public Class GerFluxoDeCaixa
 
             'INICIO - TRIBUTOS
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_tri ")
-                stbJoinGeral.AppendLine("   AND Banco = ISNULL(Banco_tri, 0) ")
-                stbJoinGeral.AppendLine("   AND Conta = ISNULL(Conta_tri, '') ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_tri AS Empresa, ISNULL(Banco_tri, 0) AS Banco, ISNULL(Conta_tri, '') AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_tri", "ISNULL(Banco_tri, 0)", "ISNULL(Conta_tri, '')"))
 
             stbSQL.AppendLine("  SELECT Empresa, Banco, Conta,")
 
@@ -650,15 +618,7 @@ Partial Public Class GerFluxoDeCaixa
             stbSQL.AppendLine("     UNION ALL ")
 
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = EmpresaBanco_vdd ")
-                stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBanco_vdd, 0) ")
-                stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBanco_vdd, '') ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT EmpresaBanco_vdd AS Empresa, ISNULL(NumeroBanco_vdd, 0) AS Banco, ISNULL(ContaBanco_vdd, '') AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "EmpresaBanco_vdd", "ISNULL(NumeroBanco_vdd, 0)", "ISNULL(ContaBanco_vdd, '')"))
 
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta, ")
 
@@ -698,15 +658,7 @@ Partial Public Class GerFluxoDeCaixa
 
             'INICIO - COMISSÃO 
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = EmpresaBanco_ctrc ")
-                stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBanco_ctrc, 0) ")
-                stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBanco_ctrc, '') ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT EmpresaBanco_ctrc AS Empresa, ISNULL(NumeroBanco_ctrc, 0) AS Banco, ISNULL(ContaBanco_ctrc, '') AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "EmpresaBanco_ctrc", "ISNULL(NumeroBanco_ctrc, 0)", "ISNULL(ContaBanco_ctrc, '')"))
 
             ' The amount per row is commission + surcharge − discount.
             stbSQL.AppendLine(" SELECT Empresa, Banco, Conta,")
@@ -737,15 +689,7 @@ Partial Public Class GerFluxoDeCaixa
             stbSQL.AppendLine("     UNION ALL ")
 
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = EmpresaBanco_ct ")
-                stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBanco_ct, 0) ")
-                stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBanco_ct, '') ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT EmpresaBanco_ct AS Empresa, ISNULL(NumeroBanco_ct, 0) AS Banco, ISNULL(ContaBanco_ct, '') AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "EmpresaBanco_ct", "ISNULL(NumeroBanco_ct, 0)", "ISNULL(ContaBanco_ct, '')"))
 
             ' Each ContaTributoParcela row is a separate installment with its own Vencimento_ctp.
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta,")
@@ -781,15 +725,7 @@ Partial Public Class GerFluxoDeCaixa
             ' INICIO = REPASSE ALUGUEL 
 
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_sdcc ")
-                stbJoinGeral.AppendLine("   AND Banco = Banco_sdcc ")
-                stbJoinGeral.AppendLine("   AND Conta = Conta_sdcc ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sdcc AS Empresa, Banco_sdcc AS Banco, Conta_sdcc AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_sdcc", "Banco_sdcc", "Conta_sdcc"))
 
             stbSQL.AppendLine("  SELECT Empresa, Banco, Conta,")
             If blnDetalhamento Then
@@ -849,15 +785,7 @@ Partial Public Class GerFluxoDeCaixa
 
             'SECURITIZAÇÃO
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_sec ")
-                stbJoinGeral.AppendLine("   AND Banco = ISNULL(NumeroBancoPg_obr, 0) ")
-                stbJoinGeral.AppendLine("   AND Conta = ISNULL(ContaBancoPg_obr, '') ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sec AS Empresa, ISNULL(NumeroBancoPg_obr, 0) AS Banco, ISNULL(ContaBancoPg_obr, '') AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_sec", "ISNULL(NumeroBancoPg_obr, 0)", "ISNULL(ContaBancoPg_obr, '')"))
 
             stbSQL.AppendLine(" SELECT Empresa, Banco, Conta,")
             If blnDetalhamento Then
@@ -899,16 +827,8 @@ Partial Public Class GerFluxoDeCaixa
                 stbSQL.AppendLine("     UNION ALL ")
 
                 stbJoinGeral.Clear()
-                If Condicao <> "" Then
-                    stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                    stbJoinGeral.AppendLine("")
-                    stbJoinGeral.AppendLine("    ON Empresa = Empresa_psi ")
-                    ' Without ISNULL, rows with a null bank or account never match a filter entry.
-                    stbJoinGeral.AppendLine("   AND Banco = Banco_psi ")
-                    stbJoinGeral.AppendLine("   AND Conta = Conta_psi ")
-                Else
-                    stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_psi AS Empresa, Banco_psi AS Banco, Conta_psi AS Conta) AS EmpBancoConta ")
-                End If
+                ' Without ISNULL, rows with a null bank or account never match a filter entry.
+                stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_psi", "Banco_psi", "Conta_psi"))
 
                 stbSQL.AppendLine("  SELECT Empresa, Banco, Conta, ")
                 If blnDetalhamento Then
@@ -940,15 +860,7 @@ Partial Public Class GerFluxoDeCaixa
                 stbSQL.AppendLine("     UNION ALL ")
 
                 stbJoinGeral.Clear()
-                If Condicao <> "" Then
-                    stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                    stbJoinGeral.AppendLine("")
-                    stbJoinGeral.AppendLine("    ON Empresa = Empresa_sdcc ")
-                    stbJoinGeral.AppendLine("   AND Banco = Banco_sdcc ")
-                    stbJoinGeral.AppendLine("   AND Conta = Conta_sdcc ")
-                Else
-                    stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sdcc AS Empresa, Banco_sdcc AS Banco, Conta_sdcc AS Conta) AS EmpBancoConta ")
-                End If
+                stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_sdcc", "Banco_sdcc", "Conta_sdcc"))
 
                 stbSQL.AppendLine("      SELECT Empresa, Banco, Conta,")
                 If blnDetalhamento Then
@@ -1010,15 +922,7 @@ Partial Public Class GerFluxoDeCaixa
             ' Accounts receivable are included in every cash-flow call, not only when
             ' PlanejamentoReceita is set.
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_sdcc ")
-                stbJoinGeral.AppendLine("   AND Banco = Banco_sdcc ")
-                stbJoinGeral.AppendLine("   AND Conta = Conta_sdcc ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_sdcc AS Empresa, Banco_sdcc AS Banco, Conta_sdcc AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_sdcc", "Banco_sdcc", "Conta_sdcc"))
 
             stbSQL.AppendLine("  SELECT Empresa, Banco, Conta, ")
             If blnDetalhamento Then
@@ -1076,15 +980,7 @@ Partial Public Class GerFluxoDeCaixa
             'INICIO - Recebido à depositar
             stbSQL.AppendLine("     UNION ALL ")
             stbJoinGeral.Clear()
-            If Condicao <> "" Then
-                stbJoinGeral.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
-                stbJoinGeral.AppendLine("")
-                stbJoinGeral.AppendLine("    ON Empresa = Empresa_rec ")
-                stbJoinGeral.AppendLine("   AND Banco = NumeroBanco_pcb ")
-                stbJoinGeral.AppendLine("   AND Conta = ContaBanco_pcb ")
-            Else
-                stbJoinGeral.AppendLine(" CROSS APPLY (SELECT Empresa_rec AS Empresa, NumeroBanco_pcb AS Banco, ContaBanco_pcb AS Conta) AS EmpBancoConta ")
-            End If
+            stbJoinGeral.Append(MontarJoinEmpBancoConta(Condicao, "Empresa_rec", "NumeroBanco_pcb", "ContaBanco_pcb"))
 
             stbSQL.AppendLine("      SELECT Empresa, Banco, Conta,")
             If blnDetalhamento Then
@@ -1173,6 +1069,27 @@ Partial Public Class GerFluxoDeCaixa
 
         Return stbSQL.ToString
 
+    End Function
+
+    ''' <summary>
+    ''' Builds the account filter of one union branch from the branch's company, bank and account
+    ''' expressions. With a Condicao it is an INNER JOIN on fn_ListEmpBancoConta; without one it is
+    ''' a CROSS APPLY that exposes the same expressions as Empresa, Banco and Conta.
+    ''' </summary>
+    Private Shared Function MontarJoinEmpBancoConta(Condicao As String, empresa As String, banco As String, conta As String) As String
+        Dim stbJoin As New StringBuilder
+
+        If Condicao <> "" Then
+            stbJoin.AppendFormat(" INNER JOIN fn_ListEmpBancoConta('{0}',',') ", Replace(Condicao, "'", "''"))
+            stbJoin.AppendLine("")
+            stbJoin.AppendLine("    ON Empresa = " & empresa & " ")
+            stbJoin.AppendLine("   AND Banco = " & banco & " ")
+            stbJoin.AppendLine("   AND Conta = " & conta & " ")
+        Else
+            stbJoin.AppendLine(" CROSS APPLY (SELECT " & empresa & " AS Empresa, " & banco & " AS Banco, " & conta & " AS Conta) AS EmpBancoConta ")
+        End If
+
+        Return stbJoin.ToString
     End Function
 
 End Class
