@@ -209,11 +209,8 @@ Public Class GerItensCotacaoServ
             res.Sucesso = False
             ' An Obra made only of spaces counts as no obra.
             If Trim(Obra) <> "" Then
-                ' Only a value with no parenthesis at all is wrapped. A01 becomes (A01), which
-                ' MontarListaObras quotes as ('A01').
-                If InStr(Obra, "(") = 0 And InStr(Obra, ")") = 0 Then
-                    Obra = "(" & Obra & ")"
-                End If
+                ' MontarListaObras takes the list with or without outer parentheses, so A01 is
+                ' quoted as ('A01').
                 res = AtualizaEstagioItensCotServTemp(infoItens, Obra)
 
             Else
@@ -1031,17 +1028,12 @@ Public Class GerItensCotacaoServ
                itemCotacaoAgrupado.QtdeCot_ItemServ < itemCotacaoAgrupado.QtdeSolicit_ItemServ Then
 
                 'Verifica as listas das de itens de dos itens de cotação
-                If listaDeInfoItensCotacoes Is Nothing Then listaDeInfoItensCotacoes = New List(Of Repositorio.ItensCotacaoServInfo)
-                If Not listaDeInfoItensCotacoes Is Nothing Then
-
-                    ' An empty list with a reduced quantity stops here, before any row is changed,
-                    ' with the message added and Sucesso not set to True.
-                    If listaDeInfoItensCotacoes.Count <= 0 Then
-                        'Informa o usuário que foi alterada a quantidade mas não foi informado um item de cotação detalhada 
-                        resultado.AddMensagem("A Quantidade informada é menor que a quantidade solicitada, mas não foi informada itens da cotação detalhado por empresa!")
-                        Return resultado
-                    End If
-
+                ' A missing or empty list with a reduced quantity stops here, before any row is
+                ' changed, with the message added and Sucesso not set to True.
+                If listaDeInfoItensCotacoes Is Nothing OrElse listaDeInfoItensCotacoes.Count <= 0 Then
+                    'Informa o usuário que foi alterada a quantidade mas não foi informado um item de cotação detalhada 
+                    resultado.AddMensagem("A Quantidade informada é menor que a quantidade solicitada, mas não foi informada itens da cotação detalhado por empresa!")
+                    Return resultado
                 End If
 
                 ' A quantity above zero but below the requested quantity means the grouped total
