@@ -248,13 +248,11 @@ Partial Public Class GerFinanceiro
 
                 If InStr("/4/30/31/", "/" & formaPgto & "/") <> 0 Then
                     Dim strFormat As New System.ComponentModel.MaskedTextProvider("00000\.00000 00000\.000000 00000\.000000 0 00000000000000")
+                    strFormat.Set(codigoBarras.ToString)
                     ' The mask is applied only to input without a dot. Input with dots goes to
                     ' the checks as typed.
                     If InStr(1, codigoBarras, ".", CompareMethod.Binary) = 0 Then
-                        strFormat.Set(codigoBarras.ToString)
                         codigoBarras = strFormat.ToString
-                    Else
-                        strFormat.Set(codigoBarras.ToString)
                     End If
 
                     resultadoExecucao = ValidarCodBarras(codigoBarras)
@@ -279,12 +277,10 @@ Partial Public Class GerFinanceiro
                 Else
                     Dim strFormat As New System.ComponentModel.MaskedTextProvider("000000000000 000000000000 000000000000 000000000000")
 
+                    strFormat.Set(codigoBarras.ToString)
                     ' Utility codes are masked only when the input has no space.
                     If InStr(1, codigoBarras, " ", CompareMethod.Binary) = 0 Then
-                        strFormat.Set(codigoBarras.ToString)
                         codigoBarras = strFormat.ToString
-                    Else
-                        strFormat.Set(codigoBarras.ToString)
                     End If
 
                     resultadoExecucao = ValidarCodBarrasConcesionarios(codigoBarras)
