@@ -390,6 +390,7 @@ Public Class GerIndices
     Dim dataFinal As Date
     Dim dataAtual As Date
     Dim dataICulture As New Globalization.CultureInfo("en-US")
+    Dim dataItemCulture As New Globalization.CultureInfo("pt-BR")
     Dim houveErro As Boolean
 
     Try
@@ -423,10 +424,7 @@ Public Class GerIndices
                 If IsNumeric(item.VALOR) Then
                   Dim dataI As Date
 
-                  dataI = Convert.ToDateTime(item.DATA, New Globalization.CultureInfo("pt-BR")).Date                                         ' Bug gerado por causa da configuracao brasileira do servico. O banco central essa mandando no formato mm-dd-yyyy, mas mesmo assim o servico está formatando para o formado brasileiro dd-mm-yyyy, gerando o erro
-                  ' Rebuilds the date from its year, month and day fields, so the current
-                  ' culture does not affect it.
-                  dataI = New Date(dataI.Year, dataI.Month, dataI.Day)
+                  dataI = Convert.ToDateTime(item.DATA, dataItemCulture).Date                                         ' Bug gerado por causa da configuracao brasileira do servico. O banco central essa mandando no formato mm-dd-yyyy, mas mesmo assim o servico está formatando para o formado brasileiro dd-mm-yyyy, gerando o erro
                   ' End date = start + one period - 1 day. A monthly value starting on the 1st
                   ' ends on the last day of that month, and a weekly one starting on the 1st ends
                   ' on the 7th. Any other code leaves dataFinal as the previous item set it.
