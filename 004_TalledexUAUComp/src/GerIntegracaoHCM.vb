@@ -48,17 +48,24 @@ Public Class GerIntegracaoHCM
             End If
             Return res
         Catch ex As Exception
-            ' The log is read after Finalize(ex), so anything Finalize records for the exception
-            ' is included in the returned messages.
-            res.Sucesso = False
-            If IntegrationRuning Is Nothing Then
-                res.AddMensagem(ex.Message)
-                Return res
-            End If
-            IntegrationRuning.Finalize(ex)
-            res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
-            Return res
+            Return TratarErroSincronizacao(res, IntegrationRuning, ex)
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Catch handling shared by the sync methods: Sucesso becomes False. Without an instance only
+    ''' the exception text is added. Otherwise the log is read after Finalize(ex), so anything
+    ''' Finalize records for the exception is included in the returned messages.
+    ''' </summary>
+    Private Shared Function TratarErroSincronizacao(res As ResultadoExecucao, IntegrationRuning As ISincronizadorHCM, ex As Exception) As ResultadoExecucao
+        res.Sucesso = False
+        If IntegrationRuning Is Nothing Then
+            res.AddMensagem(ex.Message)
+            Return res
+        End If
+        IntegrationRuning.Finalize(ex)
+        res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
+        Return res
     End Function
 
     Function ExecuteSincronismoFinanceiro(user As String) As ResultadoExecucao
@@ -90,14 +97,7 @@ Public Class GerIntegracaoHCM
             End If
             Return res
         Catch ex As Exception
-            res.Sucesso = False
-            If IntegrationRuning Is Nothing Then
-                res.AddMensagem(ex.Message)
-                Return res
-            End If
-            IntegrationRuning.Finalize(ex)
-            res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
-            Return res
+            Return TratarErroSincronizacao(res, IntegrationRuning, ex)
         End Try
     End Function
 
@@ -184,14 +184,7 @@ Public Class GerIntegracaoHCM
 
             Return res
         Catch ex As Exception
-            res.Sucesso = False
-            If IntegrationRuning Is Nothing Then
-                res.AddMensagem(ex.Message)
-                Return res
-            End If
-            IntegrationRuning.Finalize(ex)
-            res.AddMensagem(IntegrationRuning.ObtenhaLogRetorno())
-            Return res
+            Return TratarErroSincronizacao(res, IntegrationRuning, ex)
         End Try
     End Function
 
