@@ -92,11 +92,12 @@ Partial Public Class GerFinanceiro
                 ' ##############################################################################################################
 
                 ' Verificar, se há algum desconto cadastrado para o cliente, se o valor da primeira parcela descontado o valor total de descontos não pode ser zerado ou negativo.
-                If (Not valoresNovasParcelas.Any(Function(x) x.SequenciaParcela = 1)) Then
+                Dim primeiraParcela As ValoresParcelaPorSequencia = valoresNovasParcelas.FirstOrDefault(Function(x) x.SequenciaParcela = 1)
+                If primeiraParcela Is Nothing Then
                     resultado.AddMensagem("Não foi informado valor para a primeira parcela. Verifique a lista de valores informados para as parcelas!")
                     Return resultado
                 End If
-                Dim valorPrimeiraParcela As Double = valoresNovasParcelas.Select(Function(list) list).Where(Function(x) x.SequenciaParcela = 1).First().ValorParcela
+                Dim valorPrimeiraParcela As Double = primeiraParcela.ValorParcela
                 ' The first installment must be strictly greater than the total discounts. A first
                 ' installment of 50.00 with 50.00 in discounts is refused.
                 If (CDec(valorPrimeiraParcela) <= CDec(totalDescontos)) Then
