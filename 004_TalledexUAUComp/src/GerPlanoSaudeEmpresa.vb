@@ -23,6 +23,7 @@ Public Class GerPlanoSaudeEmpresa
     Dim resultadoExecucao As New ResultadoExecucao
     Dim plsEmpresa As New PlanoSaudeEmpresa
     Dim gerPlsBenef As New GerPlanoSaudeBeneficiarios
+    Dim resultadoExecAux As New ResultadoExecucao
     Dim transaction As Object 'TransactionUAU
 
     transaction = DAL.TransactionMgr.ThreadTransactionMgr
@@ -60,14 +61,14 @@ Public Class GerPlanoSaudeEmpresa
                         Dim plsEmpresaAnterior As PlanoSaudeEmpresaInfo = plsEmpresa.GetInfoData
                         ' Blocks a coverage change that would leave discount launches outside the
                         ' new period.
-                        resultadoExecucao = ValidarAlteraçaoPlanoSaudeEmpresa(plsEmpresaAnterior, infoPlanoSaude)
+                        resultadoExecAux = ValidarAlteraçaoPlanoSaudeEmpresa(plsEmpresaAnterior, infoPlanoSaude)
 
                         ' Each early return rolls back first, so the thread's transaction is not
                         ' left open.
-                        If Not resultadoExecucao.Sucesso Then
+                        If Not resultadoExecAux.Sucesso Then
                             transaction.RollbackTransaction()
                             resultadoExecucao.Sucesso = False
-                            resultadoExecucao.AddMensagem(resultadoExecucao.Mensagem)
+                            resultadoExecucao.AddMensagem(resultadoExecAux.Mensagem)
                             Return resultadoExecucao
                         End If
                     End If
@@ -76,12 +77,12 @@ Public Class GerPlanoSaudeEmpresa
                         ' Closing the company also closes its beneficiaries in this plan at the
                         ' same date. This runs inside the same transaction, so a failure there
                         ' rolls back the company change too.
-                        resultadoExecucao = gerPlsBenef.GravarEncerramento(infoPlanoSaude.Codpls_PlsEmp,
+                        resultadoExecAux = gerPlsBenef.GravarEncerramento(infoPlanoSaude.Codpls_PlsEmp,
                                                                                                            infoPlanoSaude.DataTermino_PlsEmp, infoPlanoSaude.CodEmp_PlsEmp)
-                        If Not resultadoExecucao.Sucesso Then
+                        If Not resultadoExecAux.Sucesso Then
                             transaction.RollbackTransaction()
                             resultadoExecucao.Sucesso = False
-                            resultadoExecucao.AddMensagem(resultadoExecucao.Mensagem)
+                            resultadoExecucao.AddMensagem(resultadoExecAux.Mensagem)
                             Return resultadoExecucao
                         End If
                     End If
