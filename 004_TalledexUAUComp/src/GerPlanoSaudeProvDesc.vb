@@ -284,6 +284,12 @@ Public Class GerPlanoSaudeProvDesc
             planoProvDesc.Where.CodPls_PlsPd.Value = infoPlanoSaude.CodPls_PlsPd
             planoProvDesc.Where.Tipo_PlsPd.Operator = WhereParameter.Operand.Equal
             planoProvDesc.Where.Tipo_PlsPd.Value = 5
+            ' When editing, the record's own stored row is left out, since its new version is
+            ' appended below.
+            If infoPlanoSaude.NumEvento_PlsPd > 0 Then
+                planoProvDesc.Where.NumEvento_PlsPd.Operator = WhereParameter.Operand.Different
+                planoProvDesc.Where.NumEvento_PlsPd.Value = infoPlanoSaude.NumEvento_PlsPd
+            End If
             planoProvDesc.Query.Load()
             planoLista = RetornaListaProvDescPlano(planoProvDesc, infoPlanoSaude)
 
@@ -726,11 +732,11 @@ Public Class GerPlanoSaudeProvDesc
         Dim provDescFerias As New ProvDescFerias()
         Dim verificar As Boolean
         Try
-            verificar = True
-            If gerCalculo.ConsultaProvDescCalcPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount = 0 Then verificar = False
-            If gerCalculo.ConsultaProvDescCalcMesPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount = 0 Then verificar = False
-            If calcResc.ConsultaProvDescRescisaoPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount = 0 Then verificar = False
-            If gerCalculo.ConsultaProvDescFeriasPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount = 0 Then verificar = False
+            verificar = False
+            If gerCalculo.ConsultaProvDescCalcPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
+            If gerCalculo.ConsultaProvDescCalcMesPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
+            If calcResc.ConsultaProvDescRescisaoPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
+            If gerCalculo.ConsultaProvDescFeriasPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
             Return verificar
         Catch ex As Exception
             Throw
@@ -843,13 +849,15 @@ Public Class GerPlanoSaudeProvDesc
             resultado.Sucesso = True
 
             planoSaudeBeneficiarios = gerPlanoSaudeBeneficiarios.ConsultarPlanoSaudeBeneficiarios(codigoPlano, 0)
-            For i As Integer = 0 To planoSaudeBeneficiarios.RowCount
+            For i As Integer = 0 To planoSaudeBeneficiarios.RowCount - 1
                 infoPlanoSaudeBeneficiarios = planoSaudeBeneficiarios.GetInfoData
 
-                If VerificarExistenciaNoCalculoNoPeriodoPorFuncionario(infoPlanoSaudeBeneficiarios.NumCapRh_psb, dataInicial, dataFinal) Then
+                If Not VerificarExistenciaNoCalculoNoPeriodoPorFuncionario(infoPlanoSaudeBeneficiarios.NumCapRh_psb, dataInicial, dataFinal) Then
                     resultado.Sucesso = False
                     Exit For
                 End If
+
+                planoSaudeBeneficiarios.DefaultView.MoveNext()
             Next
 
             Return resultado
@@ -985,7 +993,7 @@ Public Class GerPlanoSaudeProvDesc
 
                     planoSaudeEmpresas.DefaultView.MoveNext()
                 End While
-                msgEmpresas.Trim()
+                msgEmpresas = msgEmpresas.Trim()
                 resultado.AddMensagem(msgEmpresas & vbCrLf)
             End If
 
@@ -1019,7 +1027,7 @@ Public Class GerPlanoSaudeProvDesc
 
                     provDescFuncs.DefaultView.MoveNext()
                 End While
-                msgFuncs.Trim()
+                msgFuncs = msgFuncs.Trim()
                 resultado.AddMensagem(msgFuncs & vbCrLf)
 
                 ' Clears the collected headers when every check passed. This runs only when
