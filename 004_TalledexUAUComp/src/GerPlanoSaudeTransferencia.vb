@@ -227,13 +227,19 @@ Public Class GerPlanoSaudeTransferencia
 
                     Dim planoSaudeEmpresa As New Repositorio.PlanoSaudeEmpresa
                     planoSaudeEmpresa = New GerPlanoSaudeEmpresa().ConsultarPlanoSaudeEmpresaPorVigencia(planoSaudeEmpresaInfo)
-                    ' Returning here leaves earlier rows' beneficiaries already updated and keeps
-                    ' every transfer row, because the delete below is not reached.
+                    ' Every row is checked before any beneficiary is updated, so returning here
+                    ' changes nothing and keeps every transfer row.
                     If planoSaudeEmpresa.RowCount = 0 Then
                         resultadoExecucao.Sucesso = False
                         resultadoExecucao.AddMensagem("Existe beneficiário de plano de saúde com data término maior que o plano vigente na empresa. Verifique!")
                         Return resultadoExecucao
                     End If
+
+                    planoSaudeTransf.MoveNext()
+                Next
+
+                planoSaudeTransf = ConsultarPlanoSaudeTransfPorNumSeqTransfENumCap(numSeqTra, numCapRH)
+                For i = 1 To planoSaudeTransf.RowCount
 
                     Dim planoSaudeBenef As New Repositorio.PlanoSaudeBeneficiarios
                     planoSaudeBeneficiarioInfo = New Repositorio.PlanoSaudeBeneficiariosInfo
