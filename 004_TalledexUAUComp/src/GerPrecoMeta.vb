@@ -674,17 +674,19 @@ Public Class GerPrecoMeta
                 End While
                 retorno.Mensagem = "A exclusão dos preços meta selecionados não poderá ser realizada, pois o insumo está sendo sendo usado nas seguintes cotações:"
                 retorno.Mensagem = " "
-                ' Mensagem keeps only this last value, one "Empresa / Cotação" line per
-                ' quotation found.
+                ' The Mensagem setter appends, so the text is the header, a blank line and one
+                ' "Empresa / Cotação" line per quotation found.
                 retorno.Mensagem = sb.ToString
+                Me.listaCodPrecoMeta.Clear()
                 Return retorno
             End If
 
-            ' The queue is not cleared after deleting, so later calls on the same instance
-            ' check and delete these codes again.
+            ' The queue is cleared after deleting, so later calls on the same instance
+            ' only handle newly queued codes.
             For Each codigoItem In Me.listaCodPrecoMeta
                 pm.Delete(codigoItem)
             Next
+            Me.listaCodPrecoMeta.Clear()
             retorno.Sucesso = True
             Return retorno
         Catch ex As Exception
