@@ -454,7 +454,7 @@ Partial Public Class GerProcessoPagamento
                     strSql.AppendLine("WHERE  Entrada.Empresa_ent = " & Empresa)
                     strSql.AppendLine("       AND Entrada.Obra_ent = '" & Replace(Obra, "'", "''") & "'")
                     strSql.AppendLine("       AND Entrada.NumProc_ent = " & Processo)
-                    strSql.AppendLine("       AND vwDadosProc.TipoProc_dproc IN (0, 2, 10)")
+                    strSql.AppendLine("       AND vwDadosProc.TipoProc_dproc IN (0, 2, 10, 26)")
 
                     _OrdemCompra.loadDefaultView(strSql.ToString())
 
