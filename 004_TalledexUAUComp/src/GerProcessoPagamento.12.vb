@@ -454,7 +454,7 @@ Preco_Ioc")
                                        FROM vwDadosProc AS vdp 
                                  INNER JOIN cotacao
                                          ON vdp.Empresa_dproc = cotacao.Empresa_cot
-                                        AND vdp.NumCot_dproc = vdp.NumCot_dproc
+                                        AND vdp.NumCot_dproc = cotacao.Num_cot
                                       WHERE vdp.Empresa_dproc = {empresa} 
                                         AND vdp.NumCot_dproc = {cotacao} 
                                         AND Tipo_cot IN (2, 9, 10, 11, 12, 13)
