@@ -474,6 +474,7 @@ Partial Public Class GerProcessoPagamento
             End With
 
             While objItens.DefaultView.EOF = False
+                objItemProcSI = New ItemProcSI
                 With objItemProcSI
                     .Query.AddResultColumn("G1G2_ins")
                     .Query.AddResultColumn("Preco_itsi")
@@ -502,9 +503,9 @@ Partial Public Class GerProcessoPagamento
                             valorTotalItemSI += objItemProcSI.DefaultView.RecordSet.Fields("Preco_itsi").Value
                             objItemProcSI.DefaultView.MoveNext()
                         End While
-                        ' This is an exact Double comparison of the summed sub-item prices against
-                        ' Total_Item.
-                        If valorTotalItemSI = valorTotalItemProc Then
+                        ' The summed sub-item prices are compared with Total_Item, both rounded to
+                        ' cents.
+                        If Math.Round(valorTotalItemSI, 2) = Math.Round(valorTotalItemProc, 2) Then
                             ' A match jumps straight to MoveNext for the next process item. Any
                             ' mismatch leaves the outer loop with False, so one bad item fails the
                             ' process.
@@ -617,9 +618,9 @@ proximoRegistro:
                     End If
                 End If
 
-                ' This compares Doubles exactly with no rounding, so the OC total and the process
-                ' items must match to the last fraction.
-                If totalPorItemOC <> totalPorItemProc Then
+                ' Both totals are rounded to cents before comparison, so the OC total and the
+                ' process items must match to the cent.
+                If Math.Round(totalPorItemOC, 2) <> Math.Round(totalPorItemProc, 2) Then
                     itensCompostos = False
                     ' This also leaves through Exit Try, so the result is the default False
                     ' whenever the OC total and the process item total differ.
