@@ -551,7 +551,10 @@ Partial Public Class GerProcessoPagamento
                     ' Only list items with no stored row are saved here. Quantity is not checked,
                     ' so a new item with quantity 0 is still saved.
                     If gravarInfoItens Then
-                        gerItensProc.GravarItensProc(item.Itens_proc)
+                        resultado = gerItensProc.GravarItensProc(item.Itens_proc)
+                        If Not resultado.Sucesso Then
+                            Return resultado
+                        End If
                     End If
                 Next
 
