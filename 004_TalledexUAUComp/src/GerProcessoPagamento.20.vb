@@ -31,9 +31,16 @@ Partial Public Class GerProcessoPagamento
                 dvp.Query.Load()
 
                 Dim info As Parc_ProcInfo
+                Dim parcelasIncluidas As New List(Of String)
                 listaContasPagar = dvp.GetToList(Of ContasPagasInfo)()
 
                 Do While Not dvp.UAURecordset.EOF
+                    If parcelasIncluidas.Contains(dvp.NumParc_Pag.ToString()) Then
+                        dvp.UAURecordset.MoveNext()
+                        Continue Do
+                    End If
+                    parcelasIncluidas.Add(dvp.NumParc_Pag.ToString())
+
                     info = New Parc_ProcInfo
 
                     info.Empresa_proc = dvp.Empresa_pag
@@ -369,7 +376,7 @@ Partial Public Class GerProcessoPagamento
                     ' An existing entry missing from the list or with value 0 is deleted;
                     ' otherwise it is updated under numeroProcesso.
                     If infoAD Is Nothing OrElse infoAD.Valor_acd = 0 Then
-                        dvsAcrescDescProc.Delete(infoAD)
+                        dvsAcrescDescProc.Delete(dvsAcrescDescProc.GetInfoData())
                     Else
                         infoAD.NumProc_acd = numeroProcesso
 
@@ -409,7 +416,12 @@ Partial Public Class GerProcessoPagamento
                     If inserirParcela And infoAD.Valor_acd > 0 Then
                         infoAD.NumProc_acd = numeroProcesso
 
-                        GravarAcrescDescProc(infoAD)
+                        infoExec = GravarAcrescDescProc(infoAD)
+
+                        If Not infoExec.Sucesso Then
+                            rtn = infoExec
+                            Return rtn
+                        End If
                     End If
                 Next
             Else
