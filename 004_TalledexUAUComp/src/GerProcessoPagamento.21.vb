@@ -42,6 +42,7 @@ Partial Public Class GerProcessoPagamento
                     End If
 
                     If gc.ConsultarContratoPl(adiantamento.Empresa_AdCont, adiantamento.Contrato_AdCont).RowCount > 0 Then
+                        exists = False
                         ' exists decides whether the item rows keep ItemCont_AdSi. It becomes True
                         ' when the contract has an item-level link to the planning.
                         If gc.ConsultarVinculoContratoPorItemAoPlanejamentoPorContrato(adiantamento.Empresa_AdCont, adiantamento.Obra_AdCont, adiantamento.Contrato_AdCont).RowCount > 0 Then
@@ -430,14 +431,16 @@ WHERE  Empresa_dbp      = {0}
                         ' Each item takes the order number as read from DadosOrdemCompra after the
                         ' order has been saved.
                         itens.NumeroOC_Ioc = processo.DadosOrdemCompra.NumeroOC_Ocp
-                        ' Each call replaces result, so the check below sees only the outcome of
-                        ' the last item written.
+                        ' Each call replaces result, so writing stops at the first item that fails
+                        ' and the check below sees that outcome.
                         result = c.GravarItensOrdemcompara(itens)
+                        If Not result.Sucesso Then Exit For
                     Next
 
                     If result.Sucesso = True Then
                         For Each item As Parc_ProcInfo In processo.ListaParcProc()
                             result = GerarHistoricoProcesso(item, processo.DadosOrdemCompra.NumeroOC_Ocp, processo.Dados_proc.User_Proc)
+                            If Not result.Sucesso Then Exit For
                         Next item
                     End If
 
