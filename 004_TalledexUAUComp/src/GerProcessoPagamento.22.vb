@@ -154,7 +154,7 @@ Partial Public Class GerProcessoPagamento
                 ' unchanged.
                 For Each infoFEstoque In infoCompCorrente.ListaFEstoque
                     infoFEstoqueNovo = New FEstoqueInfo
-                    infoFEstoqueNovo = infoFEstoque
+                    infoFEstoqueNovo = CopiarRegistro(infoFEstoque)
                     If infoFEstoque.Qtde_Est >= qtdeUtilizada Then
                         infoFEstoqueNovo.Qtde_Est = qtdeUtilizada
                         qtdeUtilizada = 0
@@ -206,7 +206,7 @@ Partial Public Class GerProcessoPagamento
                         ' record's quantity.
                         For Each infoEntrada In infoCompCorrente.ListaEntrada
                             infoEntradaNovo = New EntradaInfo
-                            infoEntradaNovo = infoEntrada
+                            infoEntradaNovo = CopiarRegistro(infoEntrada)
                             If infoEntrada.Qtde_ent >= qtdeUtilizada Then
                                 infoEntradaNovo.Qtde_ent = qtdeUtilizada
                                 qtdeUtilizada = 0
@@ -254,7 +254,7 @@ Partial Public Class GerProcessoPagamento
 
                         For Each infoHistoricoEntrega In infoCompCorrente.ListaHistoricoEntrega
                             infoHistoricoEntregaNovo = New HistoricoEntregaInfo
-                            infoHistoricoEntregaNovo = infoHistoricoEntrega
+                            infoHistoricoEntregaNovo = CopiarRegistro(infoHistoricoEntrega)
                             infoHistoricoEntregaNovo.QtdeCancelada_Hen = 0
                             infoHistoricoEntregaNovo.Qtde_Hen = infoFEstoque.Qtde_Est
 
@@ -296,7 +296,7 @@ Partial Public Class GerProcessoPagamento
                         infoCompCorrente.ListaLocalInsEstoque.AddRange(infoItemProc.ListaLocalInsEstoque)
                         qtdeUtilizada = infoFEstoque.Qtde_Est
                         For Each infoLocalInsEstoque In infoCompCorrente.ListaLocalInsEstoque
-                            infoLocalInsEstoqueNovo = infoLocalInsEstoque
+                            infoLocalInsEstoqueNovo = CopiarRegistro(infoLocalInsEstoque)
                             If infoLocalInsEstoque.QtdeEst_LocEst >= qtdeUtilizada Then
                                 infoLocalInsEstoqueNovo.QtdeEst_LocEst = qtdeUtilizada
                                 qtdeUtilizada = 0
@@ -515,6 +515,11 @@ Partial Public Class GerProcessoPagamento
         Catch ex As Exception
             Throw
         End Try
+    End Function
+
+    Private Function CopiarRegistro(Of T)(ByVal origem As T) As T
+        Dim metodoClone As System.Reflection.MethodInfo = GetType(Object).GetMethod("MemberwiseClone", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
+        Return DirectCast(metodoClone.Invoke(origem, Nothing), T)
     End Function
 
 End Class
