@@ -30,6 +30,8 @@ Partial Public Class GerProcessoPagamento
 
         Dim UnidadesProprietarios As New Dictionary(Of Integer, String)
 
+        Dim UnidadesPorProduto As New Dictionary(Of Integer, Dictionary(Of Integer, Integer))
+
         Try
             'Obtem código do produto e numero da periodicidade dos itens do processo de pagamento
             SQL = ObtenhaConsultaObterUnidadesDoProcessoDePagamento(empresa, obra, numeroProcesso)
@@ -42,16 +44,18 @@ Partial Public Class GerProcessoPagamento
 
                 Dim prodUnidade As Object = rs.Fields("Prod_unid").Value
 
-                ' Keyed by NumPer_unid only: Add throws if the query returns the same period
-                ' number twice, for example under two products. Only the first entry's product is
-                ' used later for every unit.
-                Unidades.Add(numeroPer, prodUnidade)
+                ' Grouped by product, then keyed by NumPer_unid, so the same period number under
+                ' two products stays apart.
+                If Not UnidadesPorProduto.ContainsKey(prodUnidade) Then
+                    UnidadesPorProduto.Add(prodUnidade, New Dictionary(Of Integer, Integer))
+                End If
+                UnidadesPorProduto(prodUnidade).Add(numeroPer, prodUnidade)
 
                 rs.MoveNext()
 
             End While
 
-            If Unidades.Count = 0 Then
+            If UnidadesPorProduto.Count = 0 Then
 
                 ' With no unit found, the process is listed by the query whose owner join is
                 ' limited only by company. Every owner of each unit then yields a row, and that
@@ -64,12 +68,22 @@ Partial Public Class GerProcessoPagamento
 
             'Consultar os proprietarios da unidade
 
-            UnidadesProprietarios = ObtenhaProprietariosDaUnidades(empresa, Unidades)
+            ' Each product gets its own owner lookup and detail query. With several products, each
+            ' detail query is limited to its product and the results are joined with UNION ALL.
+            ' The Integer values are converted implicitly to the String parameters.
+            Dim consultas As New List(Of String)
 
-            ' Only the product of the first unit is passed, so the detail query assumes every unit
-            ' in the process belongs to that product. The Integer values are converted implicitly
-            ' to the String parameters.
-            SQL = ObtenhaConsultaDetalhesDaUnidadeDoProcessoDePagamento(obra, numeroProcesso, empresa, Unidades.FirstOrDefault.Value, UnidadesProprietarios)
+            For Each grupo As KeyValuePair(Of Integer, Dictionary(Of Integer, Integer)) In UnidadesPorProduto
+
+                UnidadesProprietarios = ObtenhaProprietariosDaUnidades(empresa, grupo.Value)
+
+                SQL = ObtenhaConsultaDetalhesDaUnidadeDoProcessoDePagamento(obra, numeroProcesso, empresa, grupo.Key, UnidadesProprietarios)
+
+                consultas.Add(If(UnidadesPorProduto.Count = 1, SQL, String.Format("SELECT * FROM ({0}) AS UnidadesProduto WHERE Prod_unid = {1}", SQL, grupo.Key)))
+
+            Next
+
+            SQL = String.Join(" UNION ALL ", consultas)
 
             resultConsulta = Unidade.ExecuteSql(SQL)
 
@@ -103,6 +117,8 @@ Partial Public Class GerProcessoPagamento
 
         Dim UnidadesProprietarios As New Dictionary(Of Integer, String)
 
+        Dim UnidadesPorProduto As New Dictionary(Of Integer, Dictionary(Of Integer, Integer))
+
         Try
             'Obtem código do produto e numero da periodicidade dos itens do processo de pagamento
             SQL = ObtenhaConsultaObterUnidadesDoProcessoDePagamentoVenda(empresa, obra, numeroProcesso)
@@ -115,13 +131,17 @@ Partial Public Class GerProcessoPagamento
 
                 Dim prodUnidade As Object = rs.Fields("Prod_unid").Value
 
-                Unidades.Add(numeroPer, prodUnidade)
+                ' Grouped by product as in ConsultarProdutoDoProcessoDePagamento.
+                If Not UnidadesPorProduto.ContainsKey(prodUnidade) Then
+                    UnidadesPorProduto.Add(prodUnidade, New Dictionary(Of Integer, Integer))
+                End If
+                UnidadesPorProduto(prodUnidade).Add(numeroPer, prodUnidade)
 
                 rs.MoveNext()
 
             End While
 
-            If Unidades.Count = 0 Then
+            If UnidadesPorProduto.Count = 0 Then
 
                 ' The always-false condition returns an empty recordset with UnidadePer's columns
                 ' instead of Nothing, so callers can still test EOF. Its columns differ from those
@@ -134,9 +154,19 @@ Partial Public Class GerProcessoPagamento
 
             'Consultar os proprietarios da unidade
 
-            UnidadesProprietarios = ObtenhaProprietariosDaUnidadesVenda(empresa, Unidades)
+            Dim consultas As New List(Of String)
 
-            SQL = RetornaConsultaDetalhesItensVendaProcessoPagamento(obra, numeroProcesso, empresa, Unidades.FirstOrDefault.Value, UnidadesProprietarios)
+            For Each grupo As KeyValuePair(Of Integer, Dictionary(Of Integer, Integer)) In UnidadesPorProduto
+
+                UnidadesProprietarios = ObtenhaProprietariosDaUnidadesVenda(empresa, grupo.Value)
+
+                SQL = RetornaConsultaDetalhesItensVendaProcessoPagamento(obra, numeroProcesso, empresa, grupo.Key, UnidadesProprietarios)
+
+                consultas.Add(If(UnidadesPorProduto.Count = 1, SQL, String.Format("SELECT * FROM ({0}) AS UnidadesProduto WHERE Prod_unid = {1}", SQL, grupo.Key)))
+
+            Next
+
+            SQL = String.Join(" UNION ALL ", consultas)
 
             resultConsulta = Unidade.ExecuteSql(SQL)
 
@@ -477,9 +507,8 @@ Partial Public Class GerProcessoPagamento
 
         For Each unidade In Unidades
 
-            ' The product code comes from the first entry for every unit, so all units of the
-            ' process are assumed to share one product. A unit of another product finds no owner
-            ' row and is stored with an empty owner.
+            ' The product code comes from the first entry; the caller passes the units of one
+            ' product at a time.
             SqlProExec = String.Format(sql, EmpresaProp, Unidades.FirstOrDefault.Value, unidade.Key)
 
             rs = proprietarios.ExecuteSql(SqlProExec)
