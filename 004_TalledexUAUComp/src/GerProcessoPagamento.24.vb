@@ -19,9 +19,8 @@ Partial Public Class GerProcessoPagamento
         Dim proprietarios As New Dictionary(Of Integer, String)
 
         For Each unidade In Unidades
-            ' The product filter always takes the Value of the first dictionary entry, not the
-            ' Value of the current unit. Every unit is therefore looked up under one product. The
-            ' IN list only ever holds the current unit's key.
+            ' The product filter takes the Value of the current unit, so each unit is looked up
+            ' under its own product. The IN list only ever holds the current unit's key.
             Dim sql As Object = String.Format(" Select TOP 1 UnidadeProprietario.Empresa_unp, UnidadeProprietario.Prod_unp,
                                 UnidadeProprietario.NumPer_unp, UnidadeProprietario.CodPes_unp, UnidadeProprietario.PorcImovel_unp, Pessoas.Nome_pes                       
                            FROM CustasProprietarioDivisao
@@ -50,7 +49,7 @@ Partial Public Class GerProcessoPagamento
 	                        And NumPer_unp IN ({2})
                         GROUP BY UnidadeProprietario.Empresa_unp, UnidadeProprietario.Prod_unp,
                               UnidadeProprietario.NumPer_unp, UnidadeProprietario.CodPes_unp, UnidadeProprietario.PorcImovel_unp, Pessoas.Nome_pes
-                        ORDER BY UnidadeProprietario.PorcImovel_unp DESC, Pessoas.Nome_pes", EmpresaProp, Unidades.FirstOrDefault().Value, unidade.Key)
+                        ORDER BY UnidadeProprietario.PorcImovel_unp DESC, Pessoas.Nome_pes", EmpresaProp, unidade.Value, unidade.Key)
 
             rsProprietario = unidadeProprietario.ExecuteSql(sql, Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
 
