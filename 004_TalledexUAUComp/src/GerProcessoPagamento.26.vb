@@ -216,6 +216,8 @@ Partial Public Class GerProcessoPagamento
             If VOProcessos.GetColumn(_Dados_Proc.ColumnNames.VendaTransFinac) & "" <> "" Then
             End If
 
+            resultado.Sucesso = True
+
             Return resultado
 
         Catch ex As Exception
