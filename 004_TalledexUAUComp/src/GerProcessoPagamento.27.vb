@@ -60,7 +60,7 @@ Partial Public Class GerProcessoPagamento
 
             Do Until rsDados.EOF
 
-                ExcluirVincProcTributoParc(empresa_proc, obra_Proc, Num_Proc, NumParc_proc, usuario)
+                ExcluirVincProcTributoParc(empresa_proc, obra_Proc, Num_Proc, rsDados.Fields.Item("NumParc_Proc").Value, usuario)
 
                 rsDados.MoveNext()
             Loop
@@ -215,7 +215,7 @@ Partial Public Class GerProcessoPagamento
 
             objSql.Clear()
 
-            If Not rsDados.BOF Then
+            If rsDados.BOF Then
                 Exit Sub
             End If
 
@@ -340,7 +340,7 @@ Partial Public Class GerProcessoPagamento
             objSql.Append(String.Format("SELECT Num_HDt AS NumeroHistEntrega
                            FROM HistoricoDtEntrega
                           WHERE Empresa_HDt = {0}
-                            AND Obra_HDt = '{1}'
+                            AND Obra_HDt = {1}
                             AND NumOC_HDt = {2}
                             AND NumProc_HDt = {3}
                             AND DataRealEnt_HDt Is NULL
@@ -355,7 +355,7 @@ Partial Public Class GerProcessoPagamento
 
                 objSql.Append(String.Format("DELETE HistoricoDtEntrega
                               WHERE Empresa_HDt = {0}
-                                AND Obra_HDt = '{1}'
+                                AND Obra_HDt = {1}
                                 AND NumOC_HDt = {2}
                                 AND Num_HDt = {3}", _HistoricoDtEntrega.Parameters.Empresa_HDt.Name, _HistoricoDtEntrega.Parameters.Obra_HDt.Name, _HistoricoDtEntrega.Parameters.NumOC_HDt.Name, rs.Fields.Item("NumeroHistEntrega").Value))
 
