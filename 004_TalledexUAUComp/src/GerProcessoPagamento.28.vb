@@ -42,6 +42,7 @@ Partial Public Class GerProcessoPagamento
                                 DadosProcParam.PorcMulta_ProcPar,
                                 DadosProcParam.TipoJuro_ProcPar,
                                 DadosProcParam.NumCidPracaPgto_ProcPar,
+                                DadosProcParam.Adiantamento_ProcPar,
                                 Dados_Proc.NumCot_Proc,
                                 Dados_Proc.TipoDoc_Proc,
                                 Dados_Proc.Contato_Proc,
@@ -301,7 +302,9 @@ Partial Public Class GerProcessoPagamento
                 Return mensagemCamadasDeNegocios
             End If
 
-            mensagemCamadasDeNegocios = VerificarAdiantamentoEmMedicao(empresa, obra, processo, dadosProcVerificacao.GetColumn("ValPagar"), False, False, 0)
+            dadosProcVerificacao = ConsultarDadosProcessoEParcela(empresa, obra, processo, numParc)
+
+            mensagemCamadasDeNegocios = VerificarAdiantamentoEmMedicao(empresa, obra, processo, dadosProcVerificacao.GetColumn("ValPagar_proc"), False, False, 0)
             If Not String.IsNullOrEmpty(mensagemCamadasDeNegocios) Then
                 Return mensagemCamadasDeNegocios
             End If
