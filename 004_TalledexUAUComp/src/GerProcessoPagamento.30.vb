@@ -133,7 +133,7 @@ Partial Public Class GerProcessoPagamento : Implements IDisposable
             ' DtPagParc_Proc and ValPagar_proc, since the outer SELECT reads those columns.
             strbSql.Append($"{selectProcessosParaMostrarStatusReembolsos}")
             strbSql.AppendLine(") AS Reembolso
-                    GROUP BY Reembolso.Empresa_proc, Reembolso.Obra_Proc, Reembolso.StatusReemb_ProcPar, Reembolso.DtPagParc_Proc
+                    GROUP BY Reembolso.Empresa_proc, Reembolso.Obra_Proc, Reembolso.StatusReemb_ProcPar, DATEADD(mm, DATEDIFF(mm, 0, Reembolso.DtPagParc_Proc), 0)
                     ORDER BY Reembolso.Empresa_proc")
 
             sql = strbSql.ToString
