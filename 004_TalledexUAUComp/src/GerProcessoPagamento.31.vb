@@ -247,7 +247,7 @@ Partial Public Class GerProcessoPagamento
                                              AND Dados_Proc.Num_Proc = Parc_Proc.Num_Proc
                                              AND Dados_Proc.Obra_Proc = Parc_Proc.Obra_Proc
                                           WHERE Parc_proc.StatusParc_proc <> 2
-												      UNION ALL
+												      UNION
 												      SELECT
 													      ContasPagas.Empresa_pag,
 													      ContasPagas.ObraProc_Pag,
@@ -280,13 +280,13 @@ Partial Public Class GerProcessoPagamento
                                     AND DadosProcParam.EmpresaProcPaiReemb_ProcPar IS NULL")
 
             ' Nothing and Date.MinValue both mean "no limit". With both limits the range is
-            ' inclusive at each end. With only one limit the comparison is strict, so a payment
-            ' dated exactly on that limit is left out. Any date filter also drops rows whose
+            ' inclusive at each end. With only a start limit that limit is included; with only an
+            ' end limit the comparison is strict, so a payment dated exactly on it is left out. Any date filter also drops rows whose
             ' DtPagParc_Proc is NULL, because comparisons with NULL are never true.
             If Not IsNothing(dataInicioProrrogacao) AndAlso Not IsNothing(dataFimProrrogacao) AndAlso dataInicioProrrogacao <> Date.MinValue AndAlso dataFimProrrogacao <> Date.MinValue Then
                 strSqlRetorno.AppendLine("                                        AND (DtPagParc_Proc BETWEEN @dataInicioProrrogacao AND @dataFimProrrogacao)")
             ElseIf Not IsNothing(dataInicioProrrogacao) AndAlso dataInicioProrrogacao <> Date.MinValue Then
-                strSqlRetorno.AppendLine("                                        AND (DtPagParc_Proc > @dataInicioProrrogacao)")
+                strSqlRetorno.AppendLine("                                        AND (DtPagParc_Proc >= @dataInicioProrrogacao)")
             ElseIf Not IsNothing(dataFimProrrogacao) AndAlso dataFimProrrogacao <> Date.MinValue Then
                 strSqlRetorno.AppendLine("                                        AND (DtPagParc_Proc < @dataFimProrrogacao)")
             End If
