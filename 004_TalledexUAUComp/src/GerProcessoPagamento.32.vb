@@ -206,7 +206,7 @@ Partial Public Class GerProcessoPagamento 'Inicio da Classe
                 .Where.NumParcFilho_Acd.Value = numParcela
                 .Where.Tipo_acd.Value = tipo
 
-                .Query.Load("AND")
+                .Query.DeleteFromQuery("AND")
                 Exit Sub
             End With
         Catch ex As Exception
