@@ -49,7 +49,7 @@ Partial Public Class GerProcessoPagamento
                 .Where.NumProc_Pag.UseParameter = False
             End With
 
-            sql.Append("SELECT SUM(TabProcesso.ValProc)  AS ValorProcesso FROM (")
+            sql.Append("SELECT ISNULL(SUM(TabProcesso.ValProc), 0)  AS ValorProcesso FROM (")
             sql.Append(_Parc_Proc.Query.GenerateSQL("AND"))
             ' UNION ALL is required because each side returns a single summed row. If both sides
             ' came to 500, UNION would collapse them into one 500 instead of giving 1000.
