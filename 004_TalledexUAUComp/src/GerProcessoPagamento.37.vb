@@ -144,6 +144,8 @@ Partial Public Class GerProcessoPagamento
                                 ON  nfe.Empresa_nfe = Notfisc_Proc.Empresa_proc
                                 AND nfe.Num_nfe = Notfisc_Proc.NumNfe_Proc
                            CROSS APPLY (
+                                      SELECT ValorParc_Proc, Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, MIN(origem) AS origem
+                                        FROM (
                                         SELECT parc_proc.ValorParc_Proc - parc_proc.descParc_Proc AS ValorParc_Proc,
                                                parc_proc.Empresa_proc,
                                                parc_proc.Obra_Proc,
@@ -176,6 +178,8 @@ Partial Public Class GerProcessoPagamento
                                                AND cp.NumProc_Pag = Notfisc_Proc.Num_Proc
                                                AND cp.NumParc_Pag = Notfisc_Proc.NumParc_Proc
                                                {1}
+                                        ) AS u
+                                       GROUP BY ValorParc_Proc, Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc
                             ) AS parc
 
                         OUTER APPLY(
