@@ -21,6 +21,8 @@ Partial Public Class GerProcessoPagamento
             ' Non-numeric entries are dropped and the rest are rewritten through CLng, so only
             ' digits reach the IN list. For example "10,abc,25" becomes "10,25".
             Dim ordensSeguras As String = String.Join(",", Split(ordensCompra, ",").Where(Function(o) IsNumeric(o)).Select(Function(o) CLng(o).ToString()))
+            ' With no numeric order the IN list holds only NULL, which matches no row.
+            If String.IsNullOrEmpty(ordensSeguras) Then ordensSeguras = "NULL"
             dados.loadDefaultView(String.Format(" SELECT Empresa_dproc, Obra_dproc, NumProc_dproc, NumCot_dproc, NumOc_dproc
        	                                   FROM vwDadosProc
        	                                  WHERE Empresa_dproc = {0}
@@ -176,7 +178,7 @@ Partial Public Class GerProcessoPagamento
                 End If
             Next
 
-            Return True
+            Return PreencherQAutomaticoNoProcesso
         Catch ex As Exception
             Throw
         Finally
