@@ -25,7 +25,7 @@ Partial Public Class GerProcessoPagamento
                                    ISNULL(adiantamento.Valor, 0) AS ValorAdiantamento
                             FROM   ContratoPl                     AS VincContrato
                                    OUTER APPLY (
-                                SELECT (ItemProcSI.Qtde_itsi * ItemProcSI.Preco_itsi) AS ValorSiAprovado
+                                SELECT SUM(ItemProcSI.Qtde_itsi * ItemProcSI.Preco_itsi) AS ValorSiAprovado
                                 FROM   (
                                            SELECT Empresa_proc,
                                                   Obra_Proc,
