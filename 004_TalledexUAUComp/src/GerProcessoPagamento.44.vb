@@ -5,6 +5,9 @@ Imports Talledex.UAU.DAL
 
 Partial Public Class GerProcessoPagamento
 
+    ' Set by GravarDVQ from blnAtualizaAnexo for the duration of the antecipado update.
+    Private atualizaAnexoAntecipado As Boolean = True
+
     Public Function DesaprovarPermissaoDvqQtde(ByVal usrConfirmou As String, ByVal codigoEmpresa As Integer _
                                                   , ByVal codigoObra As String, ByVal numeroProcesso As Integer _
                                                   , ByVal numeroParcela As Integer) As Boolean
@@ -190,12 +193,14 @@ Partial Public Class GerProcessoPagamento
                         mensagem.Append("O campo antecipado do processo foi alterado." & vbNewLine)
                         mensagem.Append("Valor antigo: não antecipado" & vbNewLine)
                         mensagem.Append("Novo valor: antecipado")
-                        SyncLock proc_Docum
-                            ' The comment and its link are keyed by "PROCESSO <number>-<obra>" in
-                            ' upper case. The note records the old and new antecipado value.
-                            proc_Docum.InserirComentario(GerAnexo.TipoComentario.Interna, UCase("PROCESSO " & numeroProcesso & "-" & codigoObra), mensagem.ToString(), Now(), usrConfirmou, codigoEmpresa, Nothing, GerAnexo.TipoSelecaoComentario.Grupo, Nothing)
-                            proc_Docum.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("PROCESSO " & numeroProcesso & "-" & codigoObra), codigoEmpresa, True)
-                        End SyncLock
+                        If atualizaAnexoAntecipado Then
+                            SyncLock proc_Docum
+                                ' The comment and its link are keyed by "PROCESSO <number>-<obra>" in
+                                ' upper case. The note records the old and new antecipado value.
+                                proc_Docum.InserirComentario(GerAnexo.TipoComentario.Interna, UCase("PROCESSO " & numeroProcesso & "-" & codigoObra), mensagem.ToString(), Now(), usrConfirmou, codigoEmpresa, Nothing, GerAnexo.TipoSelecaoComentario.Grupo, Nothing)
+                                proc_Docum.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("PROCESSO " & numeroProcesso & "-" & codigoObra), codigoEmpresa, True)
+                            End SyncLock
+                        End If
                     End If
             End Select
         Catch ex As Exception
@@ -385,9 +390,14 @@ Partial Public Class GerProcessoPagamento
                             If Me.AprovarPermissaoDvqQtde(usrConfirmou, parcela.codigo_empresa, parcela.codigo_obra, parcela.numero_processo, parcela.numero_parcela) Then
                                 ' Runs only after the flag update affected a row. Inside this
                                 ' branch aprovaDVQ is always "A", so Inclusao is always passed.
-                                AtualizarDVQProcessoPagamentoParaAntecipado(usrConfirmou, parcela.codigo_empresa, parcela.codigo_obra, parcela.numero_processo _
+                                atualizaAnexoAntecipado = blnAtualizaAnexo
+                                Try
+                                    AtualizarDVQProcessoPagamentoParaAntecipado(usrConfirmou, parcela.codigo_empresa, parcela.codigo_obra, parcela.numero_processo _
                                                                                                                              , parcela.numero_parcela, IIf("a".Equals(aprovaDVQ.ToLower), EnumPermissaoUAU.Inclusao, EnumPermissaoUAU.Exclusao) _
                                                                                                                              , parcela.tipo_DocProcesso, CType(parcela.adiantamento_parcela, Boolean))
+                                Finally
+                                    atualizaAnexoAntecipado = True
+                                End Try
                             Else
                                 Return False
                             End If
