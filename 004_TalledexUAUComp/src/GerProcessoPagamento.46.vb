@@ -464,10 +464,10 @@ Partial Public Class GerProcessoPagamento
             End Using
 
             Return New List(Of Dados_ProcInfo)
-        Catch
-            ' Any failure gives the same empty list as "nothing found", so callers cannot tell
-            ' them apart.
-            Return New List(Of Dados_ProcInfo)
+        Catch ex As Exception
+            ' Any failure is passed on to the caller, so it is never mistaken for "nothing
+            ' found".
+            Throw
         End Try
     End Function
 End Class
