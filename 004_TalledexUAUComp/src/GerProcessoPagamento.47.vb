@@ -19,9 +19,9 @@ Partial Public Class GerProcessoPagamento
             Return New List(Of Repositorio.Parc_ProcInfo)
 
         Catch ex As Exception
-            ' Any error is swallowed, so callers cannot tell a failed query from a group with no
+            ' Errors propagate to the caller, so a failed query is not taken for a group with no
             ' installments.
-            Return New List(Of Repositorio.Parc_ProcInfo)
+            Throw
         End Try
     End Function
 
@@ -40,8 +40,7 @@ Partial Public Class GerProcessoPagamento
                 Return New List(Of Repositorio.Parc_ProcInfo)
             End Using
         Catch ex As Exception
-            ' Errors and empty results both come back as an empty list.
-            Return New List(Of Repositorio.Parc_ProcInfo)
+            Throw
         End Try
     End Function
 
@@ -326,8 +325,8 @@ WHERE  DadosBancarioParcProc.Empresa_dbp     = {empresa}
    AND DadosBancarioParcProc.NumProc_dbp     = {numProcesso} 
    AND DadosBancarioParcProc.NumParcProc_dbp = {numParcela};"
             Else
-                ' This lookup returns an empty list on any error, and then only the opening
-                ' company-0 statement runs.
+                ' Errors in this lookup propagate. An empty group runs only the opening
+                ' company-0 statement.
                 Dim listaParcelasMesmoGrupo As List(Of Repositorio.Parc_ProcInfo) = CarregarProcessoNaoEnviadoPeloGrupo(empresa, primeiraParcela.Grupo_Proc)
                 For Each parcela In listaParcelasMesmoGrupo.ToList()
                     sqlDelete = $"{sqlDelete}
@@ -405,7 +404,7 @@ WHERE  DadosBancarioParcProc.Empresa_dbp     = {parcela.Empresa_proc}
             ApagarDadosBancariosParcelasProcessoEmissaoDiferente()
             Return True
         Catch ex As Exception
-            transacao.RollbackTransaction()
+            If transacao IsNot Nothing Then transacao.RollbackTransaction()
             Return False
         End Try
     End Function
