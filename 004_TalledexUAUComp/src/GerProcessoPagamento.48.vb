@@ -30,8 +30,8 @@ Partial Public Class GerProcessoPagamento
             Dim Conta As String = processo.ListaDadosBancarioParcProc(0).Conta_dbp.Trim.ToUpper()
             Dim CodPessoaAnterior As Integer = processo.listaDadosProc(0).CodForn_Proc
 
-            ' inserindo os dados bancarios iguais para as parcelas sem beneficiario substituto e diferente do portador
-            For Each parcela In (From p In processo.ListaParcProc Where p.CodPesNovoBeneficiario_proc <> CodPessoa).ToList()
+            ' inserindo os dados bancarios iguais para as parcelas cujo beneficiario substituto e o proprio portador
+            For Each parcela In (From p In processo.ListaParcProc Where p.CodPesNovoBeneficiario_proc = CodPessoa).ToList()
                 Dim dadosBancarios As New DadosBancarioParcProcInfo
                 dadosBancarios.Empresa_dbp = parcela.Empresa_proc
                 dadosBancarios.Obra_dbp = parcela.Obra_Proc.Trim.ToUpper
@@ -247,8 +247,8 @@ WHERE  (CodPesNovoBeneficiario_proc IS NULL )
         Try
             Dim ListaParcelas = RetornaListaParcelasProcessoSemDadosBancariosnNaoEnviados(empresa, obra, numProcesso)
 
-            ' An empty list is also what a failed query returns, so a query error here still
-            ' reports success.
+            ' An empty list means no parcel lacks bank data. A query error goes to the Catch
+            ' below and returns False.
             If ListaParcelas.Count < 1 Then Return True
 
             Dim banco = BuscarContaPadraoOuPrimeiraDaPessoa(codPessoa)
@@ -316,7 +316,7 @@ ORDER BY PesBanco.Padrao_pcb DESC, PesBanco.Banco_pcb, PesBanco.Conta_pcb;"
 
     ''' <summary>
     ''' The LEFT JOIN with Id_dbp IS NULL keeps only parcels with no row in DadosBancarioParcProc.
-    ''' Any error gives an empty list.
+    ''' Any error is rethrown.
     ''' </summary>
     Private Function RetornaListaParcelasProcessoSemDadosBancariosnNaoEnviados(ByVal empresa As Short, ByVal obra As String, ByVal numProcesso As Integer) As List(Of Parc_ProcInfo)
 
@@ -338,7 +338,7 @@ WHERE  DadosBancarioParcProc.Id_dbp IS NULL
                 Return dadosBancariosParcela.GetToList(Of Parc_ProcInfo).Distinct.ToList
             End Using
         Catch ex As Exception
-            Return New List(Of Parc_ProcInfo)
+            Throw
         End Try
 
 
