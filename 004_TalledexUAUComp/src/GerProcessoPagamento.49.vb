@@ -41,6 +41,8 @@ Partial Public Class GerProcessoPagamento
 	                                                               AND iproc.NumProc_Item = {1}
 	                                                               AND iproc.ObraProc_Item = '{2}')
                               AND vw.Num_Proc = {3}
+                              AND vw.Empresa_proc = {0}
+                              AND vw.Obra_Proc = '{2}'
                               GROUP BY ic.Empresa_itens, ic.Contrato_itens, im.CodMed_Item, ic.Item_itens, ic.Serv_itens, ic.Descr_itens", empresa, numprocesso, Replace(obra, "'", "''"), numprocesso))
 
             rpItensContrato.loadDefaultView(sbQuery.ToString)
