@@ -166,7 +166,7 @@ Partial Public Class GerProcessoPagamento
     End If
     Try
       With strSQL
-        .AppendLine("SELECT *")
+        .AppendLine("SELECT")
 
         .AppendLine("Dados_Proc.Empresa_Proc AS codigo_empresa,")
         .AppendLine("Dados_Proc.Desc_emp AS nome_empresa,")
@@ -182,6 +182,7 @@ Partial Public Class GerProcessoPagamento
         If (Not data = "") Then .AppendLine(String.Format(" AND DtPagParc_Proc = '{0}'", Replace(data, "'", "''")))
         .AppendLine(" ) AS Dados_Proc ")
         .AppendLine(String.Format("where empresa_proc = '{0}' AND Obra_Proc = '{1}'", empresa, Replace(obra, "'", "''")))
+        .AppendLine(" GROUP BY Dados_Proc.Empresa_Proc, Dados_Proc.Obra_Proc, Dados_Proc.Desc_emp, Descr_obr")
       End With
 
       Return strSQL.ToString
