@@ -187,7 +187,7 @@ Partial Public Class GerProcessoPagamento
 
             ' An empty or missing history is refused only when the caller marks it as mandatory.
             If histContabilObrig = True AndAlso String.IsNullOrEmpty(historicoContabil) Then
-                Select Case histContabilObrig
+                Select Case acresDesconto = 1
                     Case False
                         tipoAcR_D = "acréscimos"
                     Case True
@@ -226,7 +226,7 @@ Partial Public Class GerProcessoPagamento
                                        NumProc_Acd,
                                        NumParc_Acd, Tipo_Acd")
             Else
-                resultadoExecucao = ControlaAlcadaAcrescimoDesconto(codigoEmpresa, codigoObra, numeroProcesso, numeroParcela, valorAcresDesc, False, 0, numeroAcrescimo, usuarioLogado)
+                resultadoExecucao = ControlaAlcadaAcrescimoDesconto(codigoEmpresa, codigoObra, numeroProcesso, numeroParcela, valorAcresDesc, Not inserirAcres, 0, numeroAcrescimo, usuarioLogado)
 
                 If resultadoExecucao.Sucesso = False Then
                     Return resultadoExecucao
@@ -272,7 +272,7 @@ Partial Public Class GerProcessoPagamento
                 Return resultadoExecucao
             End If
 
-            If inserirAcres = False And acresDesconto = 0 And Format(valorAcrescDesc, "") + totalAcresProc <= 0 Then
+            If inserirAcres = False And acresDesconto = 0 And Format(valorAcrescDesc, "") + valorAcresDesc <= 0 Then
                 resultadoExecucao.Sucesso = False
                 resultadoExecucao.AddMensagem("O Valor do acréscimo não pode zerar ou deixar negativo o Total Liquido da parcela!")
                 Return resultadoExecucao
@@ -590,8 +590,8 @@ pois está com caixa fechado.
                     Valor += valorInserido
                     tipoAlcadaInserido = 7
                 Case 1 'Validação do Desconto Normal
-                    ' The new discount is subtracted from the stored total. For example, stored
-                    ' 200 and new 50 pass 150 to the limit check.
+                    ' A discount arrives negative (the API passes the signed value), so
+                    ' subtracting it adds its size: stored 200 and new -50 pass 250.
                     Valor -= valorInserido
                     tipoAlcadaInserido = 18
             End Select
