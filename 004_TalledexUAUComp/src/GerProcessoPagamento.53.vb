@@ -301,12 +301,13 @@ Partial Public Class GerProcessoPagamento
                                                 rs.Fields("TipoChq_Proc").Value, Convert.ToDouble(rs.Fields("ValPagar_proc").Value),
                                                 Usuario, True)
 
-                                                ' This runs after the UPDATE. If Contrato_Proc or
-                                                ' CodMed_Proc is null or not numeric, its ToString()
-                                                ' makes Convert.ToInt32 throw. The catch then
-                                                ' returns that message even though StatusParc_proc
-                                                ' is already 1.
-                                                negFinanceiro.AtualiaStatusMedicao(CLng(rs.Fields("Num_Proc").Value), CInt(rs.Fields("NumParc_Proc").Value), Convert.ToInt32(rs.Fields("Contrato_Proc").Value.ToString()), Convert.ToInt32(rs.Fields("CodMed_Proc").Value.ToString()), ResultadoExecucao.StatusMedicao.Liquidado, True, "", False, CStr(rs.Fields("Empresa_Proc").Value))
+                                                ' This runs after the UPDATE, and only when both
+                                                ' Contrato_Proc and CodMed_Proc are numeric. A
+                                                ' process with no contract or measurement linked
+                                                ' has no measurement status to update.
+                                                If IsNumeric(rs.Fields("Contrato_Proc").Value.ToString()) AndAlso IsNumeric(rs.Fields("CodMed_Proc").Value.ToString()) Then
+                                                    negFinanceiro.AtualiaStatusMedicao(CLng(rs.Fields("Num_Proc").Value), CInt(rs.Fields("NumParc_Proc").Value), Convert.ToInt32(rs.Fields("Contrato_Proc").Value.ToString()), Convert.ToInt32(rs.Fields("CodMed_Proc").Value.ToString()), ResultadoExecucao.StatusMedicao.Liquidado, True, "", False, CStr(rs.Fields("Empresa_Proc").Value))
+                                                End If
                                             End If
 
                                             ' An empty string is returned whether or not the
