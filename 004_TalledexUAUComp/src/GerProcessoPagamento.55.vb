@@ -131,7 +131,7 @@ Partial Public Class GerProcessoPagamento
                                         Case Else
                                             Continue For
                                     End Select
-                                    If String.IsNullOrEmpty(objRsOutro.Fields(lngCont).Value) OrElse IsNumeric(objRsOutro.Fields(lngCont).Value) Then
+                                    If String.IsNullOrEmpty(objRsOutro.Fields(lngCont).Value.ToString()) OrElse IsNumeric(objRsOutro.Fields(lngCont).Value) Then
                                         Continue For
                                     Else
                                         strSQL = strSQL & objRsOutro.Fields(lngCont).Name & " do endereço: " & objRsOutro.Fields(lngCont).Value & vbCrLf
@@ -445,7 +445,7 @@ Partial Public Class GerProcessoPagamento
                             End If
 
                             If (intFormaPgto = 30 Or intFormaPgto = 31) Then
-                                If Format(strDataBoleto, "dd/MM/yyyy") < Format(objRsVal.Fields("DataVenc").Value, "dd/MM/yyyy") Then
+                                If Not String.IsNullOrEmpty(strDataBoleto) AndAlso Not IsDBNull(objRsVal.Fields("DataVenc").Value) AndAlso CDate(strDataBoleto).Date < CDate(objRsVal.Fields("DataVenc").Value).Date Then
                                     strMsgLogCorreto = strMsgLogCorreto & "A data do boleto existente no código de barras está menor que a data de prorrogação do processo (" &
                                                        Format(objRsVal.Fields("DataVenc").Value, "dd/MM/yyyy") &
                                                        ")." & vbCrLf & vbCrLf
