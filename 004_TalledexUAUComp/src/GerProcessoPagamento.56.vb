@@ -415,8 +415,8 @@ Partial Public Class GerProcessoPagamento
     'Mantis.7876-CÓDIGO-DE-BARRA-IGUAL-Lançamento-Inicio
     Public Function ValidarDuplicidadeCodigoBarrasEPixCopiaEColaLancamento(ByVal codigoFormaPagamento As Integer, ByVal codigoBarrasPixCopiaECola As String) As ResultadoExecucao
         ' At launch, any stored row with the same code fails the check. The caller's own
-        ' installment and group are not excluded. Here the setting is compared with "Sim"
-        ' exactly, with no case folding.
+        ' installment and group are not excluded. Here the setting is compared with "SIM"
+        ' after ToUpper, so the test is case-insensitive.
         Try
             Dim resultado As New ResultadoExecucao()
             Dim objDal As Recordset
@@ -430,7 +430,7 @@ Partial Public Class GerProcessoPagamento
 
 
             'Mantis.8387-Parametrização-para-desabilitar-alerta-de-duplicidade-de-Código-de-Barras-INÍCIO-
-            If objGerConf.ConsultarConfigGerais("ConfGeral", "WValidarDuplicidadeCodBarras", "Nao") = "Sim" Then
+            If objGerConf.ConsultarConfigGerais("ConfGeral", "WValidarDuplicidadeCodBarras", "Nao").ToUpper() = "SIM" Then
                 'Mantis.8387-Parametrização-para-desabilitar-alerta-de-duplicidade-de-Código-de-Barras-FIM-
 
                 If (codigoFormaPagamento = TiposFormasPagamento.PixCopiaECola) Then
