@@ -43,7 +43,7 @@ Partial Public Class GerProcessoPagamento
                 End If
                 Return False
             Catch ex As Exception
-                Return False
+                Throw
             End Try
 
         End With
@@ -114,7 +114,7 @@ Partial Public Class GerProcessoPagamento
                 End If
                 Return False
             Catch ex As Exception
-                Return False
+                Throw
             End Try
 
         End With
