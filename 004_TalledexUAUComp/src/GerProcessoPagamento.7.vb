@@ -218,7 +218,7 @@ Partial Public Class GerProcessoPagamento
 
         sqlBuilder.Append(MontaConsultaProcEmissaoResumido(loginUsuario, 0, empresa, obra, , status, requestMobile, numero_processo))
         sqlBuilder = New System.Text.StringBuilder("SELECT TOP " & limit & " * , ROW_NUMBER() OVER(ORDER BY DtPagParc_Proc ASC) AS Row FROM (" & sqlBuilder.ToString() & ") As CONSULTA")
-        sqlBuilder.Append(" WHERE" & whereClausule)
+        sqlBuilder.Append(" WHERE " & If(Trim(whereClausule) = "", "1 = 1", whereClausule))
 
         Return sqlBuilder.ToString()
     End Function
