@@ -260,17 +260,17 @@ Partial Public Class GerProcessoPagamento
 
             Select Case tipoDesconto
                 Case EnTipoDesconto.descPagtoMed, EnTipoDesconto.descReaj
-                    totalValorOriginal = _listaDescVinculadosProcMedicao _
+                    totalValorOriginal = If(_listaDescVinculadosProcMedicao _
                                     .Where(Function(x) x.tipoDesconto = tipoDesconto) _
                                     .GroupBy(Function(x) x.processoPrincipal) _
                                     .FirstOrDefault() _
-                                    .Sum(Function(w) w.valorOriginal)
+                                    ?.Sum(Function(w) w.valorOriginal), 0.0)
                 Case EnTipoDesconto.descFatDireto
-                    totalValorOriginal = _listaDescVinculadosProcMedicao _
+                    totalValorOriginal = If(_listaDescVinculadosProcMedicao _
                                         .Where(Function(x) x.tipoDesconto = tipoDesconto) _
                                         .GroupBy(Function(x) x.processoPrincipal) _
                                         .FirstOrDefault() _
-                                        .First().valorOriginal
+                                        ?.First().valorOriginal, 0.0)
             End Select
 
             totalValorDistribuido = _listaDescVinculadosProcMedicao.Where(Function(x) x.tipoDesconto = tipoDesconto).Select(Function(v) v.valorDistribuido).Sum()
