@@ -218,11 +218,10 @@ Partial Public Class GerPropostaVenda
                 strSQL &= $"WHERE NumProp_Ptcpp = {numProposta}; "
             End If
 
-            ' Any failure is swallowed here. The caller gets no exception and cannot tell
-            ' whether rows were removed.
+            ' Any failure is passed on to the caller as an exception.
             oPixTransacaoCobParcelasProposta.ExecuteSql(strSQL)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -238,12 +237,12 @@ Partial Public Class GerPropostaVenda
         Try
             Dim oPixTransacaoCob As New PixTransacaoCob
             ' The SQL is built by a separate public function so it can also be taken as text.
-            ' This Sub discards any execution error.
+            ' This Sub passes any execution error on to the caller.
             Dim strSQL As String = AtualizarStatusPixTransacaoCobPropostaSQL(numProposta, novoStatus, usuario, numParc, numParcGer, tipo)
 
             oPixTransacaoCob.ExecuteSql(strSQL)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -323,7 +322,7 @@ Partial Public Class GerPropostaVenda
 
             oPropostaParcela.ExecuteSql(strSQL)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -344,7 +343,7 @@ Partial Public Class GerPropostaVenda
 
             oPropostaParcela.ExecuteSql(strSQL)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
