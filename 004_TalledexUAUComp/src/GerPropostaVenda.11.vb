@@ -332,7 +332,9 @@ Partial Public Class GerPropostaVenda
             End With
 
             ' The total is read from the aggregate column, which keeps the name ValComissao_pcs.
-            Return CDbl(PropostaComissao.DefaultView.Fields("ValComissao_pcs").Value)
+            Dim valorTotal As Object = PropostaComissao.DefaultView.Fields("ValComissao_pcs").Value
+            If valorTotal Is Nothing OrElse IsDBNull(valorTotal) Then Return 0
+            Return CDbl(valorTotal)
         Catch ex As Exception
             Throw
         End Try
