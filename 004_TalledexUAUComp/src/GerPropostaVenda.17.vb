@@ -105,7 +105,7 @@ Partial Public Class GerPropostaVenda
                 .AppendLine("PropostaVenda.JurosAnual_pven AS JurosAnual_ven, PropostaVenda.PeriodoMesJuros_pven As PeriodoMesJuros_ven,")
                 .AppendLine("PropostaVenda.AnteciparCorrecaoProxPer_pven AS AnteciparCorrecaoProxPer_ven,")
 
-                If variasPropostas And Not blnGeracaoBoleto Or numProposta > 0 Then
+                If variasPropostas And Not blnGeracaoBoleto Or Not variasPropostas And numProposta > 0 Then
                     .AppendLine("CapsParcela.Cap_Prc, CapsParcela.CapCorrecaoAtr_Prc, CapsParcela.CapJuros_Prc, CapsParcela.CapCorrecao_Prc,")
                     .AppendLine("CapsParcela.CapMulta_Prc, CapsParcela.CapJurosAtr_Prc, CapsParcela.CapAcrescimo_Prc, ")
                     .AppendLine("CapsParcela.CapDesconto_Prc, CapsParcela.CapDescontoCusta_prc, CapsParcela.CapDescontoAntec_Prc,")
