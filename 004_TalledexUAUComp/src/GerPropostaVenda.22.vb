@@ -140,7 +140,7 @@ Partial Public Class GerPropostaVenda
                                 Exit Try
                             End If
 
-                            If Not propItens.DefaultView.EOF Then
+                            If propItens.DefaultView.RecordCount > 0 Then
                                 Dim achouValor As Boolean
 
                                 propItens.DefaultView.MoveFirst()
@@ -214,6 +214,7 @@ Partial Public Class GerPropostaVenda
 
                     ' The finder check applies only when the chosen hierarchy has a finder level.
                     If porcentagemCaptador > 0 AndAlso gerComissao.ExisteCaptadorEstrutura(propInfo.CodHrq_pven) Then
+                        propItens.DefaultView.MoveFirst()
                         If Not ValidaComissaoCapt(propInfo.Empresa_pven, propInfo.NumComissao_pven, propItens) Then
                             mensagem = "Esta sendo realizado uma proposta de venda onde a estrutura de comissão tem o último nível definido como Captador e foi escolhido: Produto não personalizado, ou Personalizações sem o Captador cadastrado ou Captadores diferentes.Portanto, a porcentagem de comissão para o nível Captador deverá ser igual a zero."
                             ValidaDadorPropostaComissao = mensagem
