@@ -72,7 +72,7 @@ Partial Public Class GerPropostaVenda
 
                         ' A holder's share must be greater than 0 and at most 100. Only valid
                         ' shares are added to the total.
-                        If CDbl(propostaCliente.DefaultView.Fields("PorcTitular_Pcli").Value) = 0 Then
+                        If CDbl(propostaCliente.DefaultView.Fields("PorcTitular_Pcli").Value) <= 0 Then
                             mensagem = "% no contrato para o cliente: " & vbCrLf & vbCrLf &
                                         propostaCliente.DefaultView.Fields("NumPptCliente_pcli").Value & " - " & cliprospect.DefaultView.Fields("Nome_ppt").Value & vbCrLf & vbCrLf &
                                         "Não foi definida!"
