@@ -73,6 +73,7 @@ Partial Public Class GerPropostaVenda
                                 ' on or or before the control's due date. The query has no ORDER
                                 ' BY.
                                 Dim parcelaDaComissao = parcelas.Find(Function(c) c.DataVctoPcp <= controle.DataVencimento)
+                                If parcelaDaComissao Is Nothing Then Continue For
                                 Dim porcentagemComissao As Double = parcelaDaComissao.PorcentParcCom_pcp
                                 Dim valor As Double = 0
                                 ' With a zero installment percentage, the share is split evenly
