@@ -369,10 +369,14 @@ Partial Public Class GerPropostaVenda
             Me.CorrigeLogParcelas(oPropVendaInfo.NumProp_pven)
 
             ' CorrigirPropostaComissao runs after the commit, outside the renegotiation
-            ' transaction.
+            ' transaction. Its failure does not undo the saved renegotiation; the message is returned.
             t.CommitTransaction()
 
-            Me.CorrigirPropostaComissao()
+            Try
+                Me.CorrigirPropostaComissao()
+            Catch ex As Exception
+                oResultadoExecucao.Mensagem = ex.Message
+            End Try
 
             oResultadoExecucao.Sucesso = True
             Return oResultadoExecucao
