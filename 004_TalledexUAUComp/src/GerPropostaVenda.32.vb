@@ -35,8 +35,13 @@ Partial Public Class GerPropostaVenda
 
             rst = objPropostaVenda.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
 
-            dblValProvCP = MetodosGerais.Dbl(rst.Fields("ValorCurtoPrazo").Value)
-            dblValProvLP = MetodosGerais.Dbl(rst.Fields("ValorLongoPrazo").Value)
+            If rst.EOF OrElse rst.BOF Then
+                dblValProvCP = 0
+                dblValProvLP = 0
+            Else
+                dblValProvCP = MetodosGerais.Dbl(rst.Fields("ValorCurtoPrazo").Value)
+                dblValProvLP = MetodosGerais.Dbl(rst.Fields("ValorLongoPrazo").Value)
+            End If
         Catch ex As Exception
             Throw
         End Try
