@@ -147,7 +147,7 @@ Partial Public Class GerPropostaVenda
                                     ' The values computed from the installments are used only when
                                     ' the proposal has no contract dates stored.
                                     If objDadosPropostaVenda.IsColumnNull(PropostaVenda.ColumnNames.DataIniContrato_pven.ToString()) Then
-                                        .Add(PropostaVenda.Parameters.DataIniContrato_pven, dtIniContrato)
+                                        .Add(PropostaVenda.Parameters.DataIniContrato_pven, IIf(dtIniContrato = Nothing, DBNull.Value, dtIniContrato))
                                     Else
                                         ' An existing start date is clamped to the new sale date.
                                         ' An existing end date is shifted by months instead, so
@@ -157,7 +157,7 @@ Partial Public Class GerPropostaVenda
                                     End If
 
                                     If objDadosPropostaVenda.IsColumnNull(PropostaVenda.ColumnNames.DataFimContrato_pven.ToString()) Then
-                                        .Add(PropostaVenda.Parameters.DataFimContrato_pven, dtFimContrato)
+                                        .Add(PropostaVenda.Parameters.DataFimContrato_pven, IIf(dtFimContrato = Nothing, DBNull.Value, dtFimContrato))
                                     Else
                                         .Add(PropostaVenda.Parameters.DataFimContrato_pven, DateAdd(DateInterval.Month, numMesesDifDataProp, objDadosPropostaVenda.DataFimContrato_pven))
                                     End If
@@ -740,10 +740,10 @@ Partial Public Class GerPropostaVenda
                                 End If
                             End If
                         End If
-                        ' Reached whenever the proposal row exists, including when its
-                        ' confirmation date is not a date and nothing was written.
-                        objTransactionMgr.CommitTransaction()
                     End If
+                    ' Reached whenever the transaction was begun, including when the proposal
+                    ' row is missing or its confirmation date is not a date and nothing was written.
+                    objTransactionMgr.CommitTransaction()
                 End If
             End If
 
