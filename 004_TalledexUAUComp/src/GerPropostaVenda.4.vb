@@ -125,19 +125,19 @@ Partial Public Class GerPropostaVenda
                                 End If
 
                                 ' With no stored contract start, the first installment's clamped
-                                ' date from above is used.
+                                ' date from above is used, and it stays null when there is none.
                                 If objPropostaVenda.IsColumnNull("DataIniContrato_pven") Then
-                                    .Add(PropostaVenda.Parameters.DataIniContrato_pven, datDtVenc)
+                                    .Add(PropostaVenda.Parameters.DataIniContrato_pven, IIf(datDtVenc = Date.MinValue, DBNull.Value, datDtVenc))
                                 Else
                                     .Add(PropostaVenda.Parameters.DataIniContrato_pven,
                                      IIf(objPropostaVenda.DataIniContrato_pven < dataVenda, dataVenda, objPropostaVenda.DataIniContrato_pven))
                                 End If
 
                                 ' With no stored contract end, the shifted installment date from
-                                ' datPer is used. A stored end is always shifted by months, never
-                                ' clamped.
+                                ' datPer is used, and it stays null when there is none. A stored
+                                ' end is always shifted by months, never clamped.
                                 If objPropostaVenda.IsColumnNull("DataFimContrato_pven") Then
-                                    .Add(PropostaVenda.Parameters.DataFimContrato_pven, datPer)
+                                    .Add(PropostaVenda.Parameters.DataFimContrato_pven, IIf(datPer = Date.MinValue, DBNull.Value, datPer))
                                 Else
                                     .Add(PropostaVenda.Parameters.DataFimContrato_pven,
                                      DateAdd(DateInterval.Month, intMesesMesNovaData, objPropostaVenda.DataFimContrato_pven))
