@@ -85,7 +85,11 @@ Partial Public Class GerProspect
 
         Dim uauProspFis As New ProspectFis
 
+        Dim oTransactionMgr As DAL.TransactionMgr = DAL.TransactionMgr.ThreadTransactionMgr
+
         Try
+            oTransactionMgr.BeginTransaction()
+
             ' Saving is a replace: the prospect's row is deleted and the whole ProspectFisInfo
             ' inserted again. Fields not set in the info are not kept from the old row.
             uauProspFis.Delete(ProspectFisInfo.NumPpt_ppf)
@@ -97,8 +101,11 @@ Partial Public Class GerProspect
                 Me.AtualizarDadosAdicionaisPessoa(ProspectFisInfo.NumPpt_ppf, usuarioLogado)
             End If
 
+            oTransactionMgr.CommitTransaction()
+
         Catch ex As Exception
 
+            oTransactionMgr.RollbackTransaction()
             Throw
 
         End Try
@@ -130,6 +137,7 @@ Partial Public Class GerProspect
             End Using
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
