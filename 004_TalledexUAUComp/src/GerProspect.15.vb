@@ -294,6 +294,7 @@ Partial Public Class GerProspect
                 ' nor the external message.
                 If Not String.IsNullOrEmpty(strStCampoUsrPar) And strStCampoUsrCad <> strStCampoUsrPar Then
                     GerMailInterno.GerarMailInterno(strMsgComent.ToString, CStr(RsParc.Fields("UsrCad_pca").Value), strLogin, DateTime.Now, "")
+                    Email = New EmailMensagem
                     Email.AddDestinatario(strStCampoUsrPar)
                     'Propriedades adicionais do email 
                     Email.ConteudoEmHtml = True
