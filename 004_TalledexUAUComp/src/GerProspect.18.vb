@@ -225,7 +225,7 @@ Partial Public Class GerProspect
                 'Deleta todos e Depois inclui de novo
                 oProspInteresseProduto.Query.DeleteFromQuery("AND")
 
-                If oProspInteresseProd.RowCount > 0 Then
+                If oProspInteresseProd IsNot Nothing AndAlso oProspInteresseProd.RowCount > 0 Then
                     oProspInteresseProd.DefaultView.Filter = ""
                     oProspInteresseProd.DefaultView.MoveFirst()
                     Do While Not oProspInteresseProd.DefaultView.EOF
@@ -473,23 +473,21 @@ Partial Public Class GerProspect
                             aListaEmailProspects = Split(odtsProstect.Email_ppt, ";")
                             For j = 0 To UBound(aListaEmailProspects)
                                 If (Trim(LCase(aListaEmailProspects(j))) = LCase(aListaEmails(i))) Then
-                                    encontrouProspectDuplicado = True
                                     ' A numProspect of -1 or less marks a prospect not yet
                                     ' saved, so no row is excluded; otherwise a row with the
                                     ' prospect's own number is not reported as a duplicate of
                                     ' itself.
                                     If (numProspect > -1 AndAlso odtsProstect.Num_ppt = numProspect) Then
                                         blnIgnorarEsteproposta = True
-                                    End If
-
-                                    If blnIgnorarEsteproposta = False Then
+                                    Else
+                                        encontrouProspectDuplicado = True
                                         strNumProspect = odtsProstect.Num_ppt & " - " & odtsProstect.Nome_ppt
                                     End If
                                 End If
                             Next
                             odtsProstect.MoveNext()
                         End While
-                        If blnIgnorarEsteproposta = False And encontrouProspectDuplicado = True Then
+                        If encontrouProspectDuplicado = True Then
                             ' One line is appended per duplicated input address, so "a@x;b@y"
                             ' with both taken yields two lines in the final message.
                             strMensagemDuplicado += vbCrLf & "O e-mail [" & aListaEmails(i) & "] já encontra-se cadastrado para o prospect: " & strNumProspect & ". "
