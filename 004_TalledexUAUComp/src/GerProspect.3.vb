@@ -204,7 +204,8 @@ Partial Public Class GerProspect
                                 " AND (ProspectHistoricoRespons.DataFim_phr IS NULL) " &
                                 " AND (NOT (Prospect.CodPesRespons_ppt IS NULL)) " &
                                 " AND (ProspectGrupoRelacionamento.DataFim_pgr IS NULL) " &
-                                " AND (DATEDIFF (Day, ProspectHistoricoRespons.DataCad_phr, getdate()) > " & Tempo & ")"
+                                " AND (DATEDIFF (Day, ProspectHistoricoRespons.DataCad_phr, getdate()) > " & Tempo & ")" &
+                                " GROUP BY Prospect.Num_ppt, ProspectHistoricoRespons.DataCad_phr, Prospect.CodPesRespons_ppt"
             strSQL = coll.Query.GenerateSQL("AND") & strCriterios
 
             rs = New Recordset
