@@ -249,7 +249,7 @@ Partial Public Class GerProventoDesconto
             If infoPDNova Is Nothing Then
                 Throw New ExceptionValidacaoUAU("O Objeto de proventos/desconto está nulo!")
             End If
-            ' Empty strings, a zero CodPesFav or CodEntidade, and a DataAlt whose text is
+            ' Empty strings, a zero CodPesFav or CodEntidade, and a DataAlt dated
             ' 01/01/1900 are all stored as database nulls. Later checks and the saved row then see
             ' one form of "no value". The history save repeats the same rules, and the two must be
             ' kept in step.
@@ -258,9 +258,8 @@ Partial Public Class GerProventoDesconto
             If infoPDNova.IsColumnNull("DataAlt_PDFunc") Then
                 infoPDNova.SetColumnNull("DataAlt_PDFunc")
             Else
-                ' The date is matched by its text form, so the match depends on how the current
-                ' culture formats DateTime.
-                If infoPDNova.DataAlt_PDFunc.ToString.Equals("01/01/1900") Then infoPDNova.SetColumnNull("DataAlt_PDFunc")
+                ' The date part is compared with 01/01/1900, ignoring the time of day.
+                If infoPDNova.DataAlt_PDFunc.Date = New DateTime(1900, 1, 1) Then infoPDNova.SetColumnNull("DataAlt_PDFunc")
             End If
             If infoPDNova.IsColumnNull("CodPesFav_PDFunc") OrElse infoPDNova.CodPesFav_PDFunc.ToString.Equals("0") Then infoPDNova.SetColumnNull("CodPesFav_PDFunc")
             If infoPDNova.CodTv_PDFunc Is Nothing OrElse infoPDNova.CodTv_PDFunc.ToString.Equals("") Then infoPDNova.SetColumnNull("CodTv_PDFunc")
@@ -323,7 +322,7 @@ Partial Public Class GerProventoDesconto
                         resultado.Sucesso = False
                     End If
                 End If
-            Else ' Registro não existe na tabela, deve ser efetuado um insert
+            ElseIf validaGeracaoHistorico Then ' Registro não existe na tabela, deve ser efetuado um insert
                 blnValido = True
 
                 ' A new entry has no stored row to compare with, so Nothing takes its place.
@@ -393,9 +392,9 @@ Partial Public Class GerProventoDesconto
             If historicoProvDescFunc.IsColumnNull("DataAlt_PDFunc") Then
                 historicoProvDescFunc.SetColumnNull(historicoProvDescFunc.ColumnNames.DataAlt_PDFunc)
             Else
-                ' As in the main save, this date is matched by its text form, which depends on the
-                ' current culture.
-                If historicoProvDescFunc.DataAlt_PDFunc.ToString.Equals("01/01/1900") Then historicoProvDescFunc.SetColumnNull(historicoProvDescFunc.ColumnNames.DataAlt_PDFunc)
+                ' As in the main save, the date part is compared with 01/01/1900, ignoring the
+                ' time of day.
+                If historicoProvDescFunc.DataAlt_PDFunc.Date = New DateTime(1900, 1, 1) Then historicoProvDescFunc.SetColumnNull(historicoProvDescFunc.ColumnNames.DataAlt_PDFunc)
             End If
             If historicoProvDescFunc.IsColumnNull(historicoProvDescFunc.ColumnNames.CodPesFav_PDFunc) OrElse historicoProvDescFunc.CodPesFav_PDFunc.ToString.Equals("0") Then historicoProvDescFunc.SetColumnNull(historicoProvDescFunc.ColumnNames.CodPesFav_PDFunc)
             If historicoProvDescFunc.CodTv_PDFunc Is Nothing OrElse historicoProvDescFunc.CodTv_PDFunc.ToString.Equals("") Then historicoProvDescFunc.SetColumnNull(historicoProvDescFunc.ColumnNames.CodTv_PDFunc)
