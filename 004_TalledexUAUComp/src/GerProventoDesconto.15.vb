@@ -50,9 +50,9 @@ Partial Public Class GerProventoDesconto
                 .Query.AddResultColumn("CodIncINSS_PDEmp")
                 .Query.AddResultColumn("CodIncIRRF_PDEmp")
                 .Query.AddResultColumn("CodIncFGTS_PDEmp")
-                .Query.AddResultExpression("convert(NVARCHAR,CINSS.CodESocial_tces) +  ' - ' +  convert(NVARCHAR,CINSS.Descricao_tces)  AS CodIncINSS_PD")
-                .Query.AddResultExpression("convert(NVARCHAR,CIRRF.CodESocial_tces) +  ' - ' +  convert(NVARCHAR,CIRRF.Descricao_tces)  AS CodIncIRRF_PD")
-                .Query.AddResultExpression("convert(NVARCHAR,CFGTS.CodESocial_tces) +  ' - ' +  convert(NVARCHAR,CFGTS.Descricao_tces)  AS CodIncFGTS_PD")
+                .Query.AddResultExpression("convert(NVARCHAR,CINSS.CodESocial_tces) +  ' - ' +  convert(NVARCHAR(MAX),CINSS.Descricao_tces)  AS CodIncINSS_PD")
+                .Query.AddResultExpression("convert(NVARCHAR,CIRRF.CodESocial_tces) +  ' - ' +  convert(NVARCHAR(MAX),CIRRF.Descricao_tces)  AS CodIncIRRF_PD")
+                .Query.AddResultExpression("convert(NVARCHAR,CFGTS.CodESocial_tces) +  ' - ' +  convert(NVARCHAR(MAX),CFGTS.Descricao_tces)  AS CodIncFGTS_PD")
                 .Query.AddResultColumn("DataInicio_PDEmp")
                 .Query.AddResultColumn("DataTermino_PDEmp")
                 .Query.AddResultExpression("Pessoas.Cod_pes")
@@ -237,8 +237,10 @@ Partial Public Class GerProventoDesconto
                 .Where.TipoHistorico_PDEmp.Value = tipoHistorico
                 .Where.DataInicio_PDEmp.Operator = WhereParameter.Operand.GreaterThanOrEqual
                 .Where.DataInicio_PDEmp.Value = dataInicio
-                ' Neither Top nor an order is set here, so every matching row is loaded and
-                ' GetInfoData reads from that full set.
+                ' Only the most recently recorded matching row is loaded, and GetInfoData reads
+                ' that row.
+                .Query.Top = 1
+                .Query.AddOrderBy("Num_PDEmp", WhereParameter.Dir.DESC)
                 .Query.Load("AND")
 
                 If .RowCount > 0 Then
