@@ -456,13 +456,12 @@ Partial Public Class GerProventoDesconto
                             .AvisoPrevioTrab.Codigo
                         }
 
-                    ' This list is the previous case's two codes followed by
+                    ' This list is the previous case's two codes, without
                     ' SaldoBolsaAuxilioRescisao.
                     Case EnProventoDesconto.ENUM_TIPOEVENTO.SalarioRescisaoSemEstagiarioAvisoPrevioTrab
                         Return New List(Of String) From {
                             .SaldoSalarioRescisao.Codigo,
-                            .AvisoPrevioTrab.Codigo,
-                            .SaldoBolsaAuxilioRescisao.Codigo
+                            .AvisoPrevioTrab.Codigo
                         }
 
                     ' One time-off remuneration code per worker type.
@@ -720,11 +719,10 @@ Partial Public Class GerProventoDesconto
                             .DevolucaoAdiantamentoDecTercSalarioRescisao.Codigo
                                 })
                         Return listEventos
-                    ' This case is derived from FeriasDecTercNaRescisao, not from
-                    ' FeriasDecTercComRateioNaRescisao. It therefore has none of the 13th-salary
-                    ' apportionment codes added just above.
+                    ' This case is derived from FeriasDecTercComRateioNaRescisao. It therefore
+                    ' has all of the 13th-salary apportionment codes added just above.
                     Case EnProventoDesconto.ENUM_TIPOEVENTO.FeriasDecTercComRateioNaRescisaoSemIrrfFerias
-                        Dim listEventos = ObterListaEventosFixos(EnProventoDesconto.ENUM_TIPOEVENTO.FeriasDecTercNaRescisao)
+                        Dim listEventos = ObterListaEventosFixos(EnProventoDesconto.ENUM_TIPOEVENTO.FeriasDecTercComRateioNaRescisao)
                         ' List.Remove deletes only the first match and returns False if the code
                         ' is absent. The source list holds IrrfFeriasFolha once, so the result has
                         ' one entry fewer. IrrfFeriasRescisao stays in the list.
