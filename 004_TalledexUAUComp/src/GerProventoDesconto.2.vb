@@ -256,7 +256,7 @@ Partial Public Class GerProventoDesconto
 
             If historicoProvDescEmp.IsColumnNull("DataAlt_PDEmp") Then
                 historicoProvDescEmp.SetColumnNull(historicoProvDescEmp.ColumnNames.DataAlt_PDEmp)
-            ElseIf historicoProvDescEmp.DataAlt_PDEmp.ToString.Equals("01/01/1900") Then
+            ElseIf historicoProvDescEmp.DataAlt_PDEmp.Date.Equals(New Date(1900, 1, 1)) Then
                 historicoProvDescEmp.SetColumnNull(historicoProvDescEmp.ColumnNames.DataAlt_PDEmp)
             End If
 
@@ -353,12 +353,15 @@ Partial Public Class GerProventoDesconto
                     resultadoExecucao = GravarHistProvDescEmpresaESocial(histProvDescEmpInfo)
 
                 Else
-                    histProvDescEmpInfo = ConsultarHistProvDescEmpresaESocialPorDataInicioValidade(rs.Fields("CodProvDesc_PD").Value, eventoConf.CodEmp_evtc, eventoConf.DataInicio_evtc).GetInfoData()
-                    histProvDescEmpInfo.CodEmp_PDEmp = eventoConf.CodEmp_evtc
-                    histProvDescEmpInfo.Acao_PDEmp = eventoConf.AcaoEvento_evtc
-                    histProvDescEmpInfo.UsrAlt_PDEmp = usuarioLogado
-                    histProvDescEmpInfo.CodEvento_PDEmp = eventoConf.NumSeq_evtc
-                    resultadoExecucao = GravarHistProvDescEmpresaESocial(histProvDescEmpInfo)
+                    histProvDescEmps = ConsultarHistProvDescEmpresaESocialPorDataInicioValidade(rs.Fields("CodProvDesc_PD").Value, eventoConf.CodEmp_evtc, eventoConf.DataInicio_evtc)
+                    If histProvDescEmps.RowCount > 0 Then
+                        histProvDescEmpInfo = histProvDescEmps.GetInfoData()
+                        histProvDescEmpInfo.CodEmp_PDEmp = eventoConf.CodEmp_evtc
+                        histProvDescEmpInfo.Acao_PDEmp = eventoConf.AcaoEvento_evtc
+                        histProvDescEmpInfo.UsrAlt_PDEmp = usuarioLogado
+                        histProvDescEmpInfo.CodEvento_PDEmp = eventoConf.NumSeq_evtc
+                        resultadoExecucao = GravarHistProvDescEmpresaESocial(histProvDescEmpInfo)
+                    End If
                 End If
                 resultadoExecucao.Sucesso = True
             End If
