@@ -405,7 +405,7 @@ Partial Public Class GerProventoDesconto
                 .Joins("CFGTS").CodIncFGTS_PDFunc.JoinColumn = "CodESocial_tces"
 
                 If Not codigoFuncionario = "" Then
-                    .Where.NumCapRH_PDFunc.Operator = WhereParameter.Operand.IS_NOT_NULL
+                    .Where.NumCapRH_PDFunc.Operator = WhereParameter.Operand.Equal
                     .Where.NumCapRH_PDFunc.Value = codigoFuncionario
                 End If
 
