@@ -316,7 +316,7 @@ Partial Public Class GerProventoDesconto
             End If
             If proventoDesconto.IsColumnNull("DataAlt_PDEmp") Then
                 proventoDesconto.SetColumnNull("DataAlt_PDEmp")
-            ElseIf proventoDesconto.DataAlt_PDEmp.ToString().Equals("01/01/1900") Then
+            ElseIf proventoDesconto.DataAlt_PDEmp.Date.Equals(New Date(1900, 1, 1)) Then
                 proventoDesconto.SetColumnNull("DataAlt_PDEmp")
             End If
             If proventoDesconto.IsColumnNull("CodPesFav_PDEmp") OrElse proventoDesconto.CodPesFav_PDEmp.ToString().Equals("0") Then
@@ -446,11 +446,11 @@ Partial Public Class GerProventoDesconto
             End If
 
             provDesc = CType(ConverterProvDesc(info, provDesc.GetType()), ProvDescInfo)
-            ' Both validators assign the caller's resultado object, which is ByRef. A failure
+            ' Both validators report into the caller's resultado object, which is ByRef. A failure
             ' returns at once, without the company header and without the remaining checks.
             validador = ProvDescValidadorFactory.RetornaValidador(info.CodProvDesc_PDEmp)
             If Not IsNothing(validador) Then
-                resultado = validador.ExecutarValidacao(provDesc)
+                AcumularResultadoValidador(resultado, validador.ExecutarValidacao(provDesc))
                 If Not resultado.Sucesso Then
                     Return resultado
                 End If
@@ -458,7 +458,7 @@ Partial Public Class GerProventoDesconto
 
             validador = New ValidarRubricaGeral
             If Not IsNothing(validador) Then
-                resultado = validador.ExecutarValidacao(provDesc)
+                AcumularResultadoValidador(resultado, validador.ExecutarValidacao(provDesc))
                 If Not resultado.Sucesso Then
                     Return resultado
                 End If
@@ -503,10 +503,10 @@ Partial Public Class GerProventoDesconto
                 End If
 
                 ' A failure here returns immediately, carrying only ValidaProvDescEmp's message.
-                resultadoInterno = ValidaProvDescEmp(info)
-                If Not resultadoInterno.Sucesso Then
+                Dim resultadoESocial As ResultadoExecucao = ValidaProvDescEmp(info)
+                If Not resultadoESocial.Sucesso Then
                     resultado.Sucesso = False
-                    resultado.AddMensagem(resultadoInterno.Mensagem)
+                    resultado.AddMensagem(resultadoESocial.Mensagem)
                     Return resultado
                 End If
 
@@ -546,6 +546,15 @@ Partial Public Class GerProventoDesconto
             Throw ex
         End Try
     End Function
+
+    Private Sub AcumularResultadoValidador(ByRef resultado As ResultadoExecucao, ByVal resultadoValidador As ResultadoExecucao)
+        If IsNothing(resultado) Then
+            resultado = resultadoValidador
+            Return
+        End If
+        If Not resultadoValidador.Sucesso Then resultado.AddMensagem(resultadoValidador.Mensagem)
+        resultado.Sucesso = resultadoValidador.Sucesso
+    End Sub
 #End Region
 
 #Region "Funções para os eventos do Governo"
