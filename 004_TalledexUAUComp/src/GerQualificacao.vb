@@ -702,7 +702,7 @@ Public Class GerQualificacao : Implements IDisposable
                 ' Each matched record is reloaded by its number and stamped with the return date
                 ' and user. A valid line sets Qualificado and clears the error log; any other line
                 ' sets Reprovado and keeps the line's error. An internal comment is recorded for
-                ' every record.
+                ' every record saved.
                 If linha.ExisteQualificacao Then
                     For Each Qualificação In linha.Qualificacoes
                         repQualificacao = ConsultarQualificacaoNumCap(Qualificação.NumeroCapRH).GetInfoData
@@ -719,8 +719,14 @@ Public Class GerQualificacao : Implements IDisposable
                                 MensagemErroRetorno += MontaMensagemRetornoErro(Qualificação, linha.MensagemErro)
                             End If
                         End With
-                        ValidacaoSucesso = GravarQualificacao(repQualificacao, True).Sucesso
-                        GerarAnexoRegistro(repQualificacao, NomeArquivo, Caminho, Now(), Usuario, Qualificação.CodigoEmpresa)
+                        Dim resultadoGravacao As ResultadoExecucao = GravarQualificacao(repQualificacao, True)
+                        ValidacaoSucesso = resultadoGravacao.Sucesso
+                        If ValidacaoSucesso Then
+                            GerarAnexoRegistro(repQualificacao, NomeArquivo, Caminho, Now(), Usuario, Qualificação.CodigoEmpresa)
+                        Else
+                            resultadoAtualizacao.Sucesso = False
+                            MensagemErroRetorno += MontaMensagemRetornoErro(Qualificação, resultadoGravacao.Mensagem)
+                        End If
                     Next
                 Else
                     ' A line with no matching record makes the whole result unsuccessful and adds
@@ -811,11 +817,15 @@ Public Class GerQualificacao : Implements IDisposable
                 resultado.AddMensagem(MensagemErroRetorno)
             End If
 
-            ' The error message is already complete at this point, so it lists every line with an
-            ' error whether or not its records are saved.
+            ' The line errors are already in the message at this point, so it lists every line
+            ' with an error whether or not its records are saved; failed saves are added below.
             For Each qualificacao In listaQualificacoes
                 If qualificacao.ExisteQualificacao Then
-                    AtualizaQualificacoesArquivoRejeitado(qualificacao, Usuario, NomeArquivo, Caminho, resultado.Mensagem)
+                    Dim resultadoGravacao As ResultadoExecucao = AtualizaQualificacoesArquivoRejeitado(qualificacao, Usuario, NomeArquivo, Caminho, resultado.Mensagem)
+                    If Not resultadoGravacao.Sucesso Then
+                        resultado.Sucesso = False
+                        resultado.AddMensagem(resultadoGravacao.Mensagem)
+                    End If
                 End If
             Next
 
@@ -919,7 +929,7 @@ Public Class GerQualificacao : Implements IDisposable
         Dim retorno As New ResultadoExecucao
         Dim infoArq As New FileInfo(NomeArquivo)
         Try
-            If Split(NomeArquivo, ".").Length < 5 Then
+            If Split(NomeArquivo, ".").Length < 6 Then
                 retorno.AddMensagem("O nome do arquivo é inválido!")
             End If
 
