@@ -1921,9 +1921,8 @@ Public Class GerQuestionario
             identQuest = MontarIdentificadorQuestionario(constanteComent, chaveComent, empresaComent)
             transMgr.BeginTransaction()
 
-            ' This removes the pocket copies of every identifier of this form, not only
-            ' identQuest.
-            ExcluirQuestionarioPocketPorNumeroFormulario(numForm)
+            ' This removes only the pocket copy of this form for identQuest.
+            ExcluirQuestionarioPocket(numForm, identQuest)
             ExcluirRespostasPorQuestionario(numForm, identQuest)
             ExcluirQuestionarioPorChave(numForm, identQuest)
             oAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Questionario, constanteComent & " " & chaveComent, empresaComent, True)
@@ -2294,7 +2293,7 @@ Public Class GerQuestionario
                     transMgr.RollbackTransaction()
                 End If
             End If
-            quest.questionarioGravado = continuar
+            quest.questionarioGravado = quest.QuestionarioValidado AndAlso continuar
 
         Catch ex As Exception
             transMgr.RollbackTransaction()
