@@ -113,7 +113,7 @@ Public Class GerReintegracao
                     .Where.Complementar_Res.Operator = WhereParameter.Operand.Equal
                     .Where.Complementar_Res.Value = 0
                     .Query.Load()
-                    If .RowCount > 0 Then
+                    If .RowCount > 0 AndAlso Not TypeOf .GetColumn("DataRescisao") Is DBNull Then
                         Return CDate(.GetColumn("DataRescisao"))
                     Else
                         Return Nothing
@@ -591,6 +591,12 @@ Public Class GerReintegracao
             'Busca as informações de reintegração para excluir
             InfoReintegracao = BuscaInfoReintegracao(InfoReintegracao.NumCapRH_Reint, InfoReintegracao.NumReint_Reint)
 
+            If InfoReintegracao Is Nothing Then
+                ReturnExclusao = New ResultadoExecucao() With {.Sucesso = False}
+                ReturnExclusao.AddMensagem("A reintegração informada não foi encontrada. Verifique.")
+                Return ReturnExclusao
+            End If
+
             'Valida a exclusão
             ReturnExclusao = ValidarExclusaoReintegracao(InfoReintegracao)
 
@@ -964,21 +970,23 @@ Public Class GerReintegracao
                 End If
 
                 'Validar se existe calculo com data superior a data da rescisão/reintegração cancelada
-                If ExisteMesFolhaFechadoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res")), msg) Then
-                    Resultado.AddMensagem(msg)
-                    qtdeProcessos += 1
-                End If
-                If ExisteCalcFeriasGeradoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res"))) Then
-                    Resultado.AddMensagem("Existe cálculo de férias geradas após a data da rescisão cancelada do funcionário.")
-                    qtdeProcessos += 1
-                End If
-                If ExisteAdiantGeradoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res"))) Then
-                    Resultado.AddMensagem("Existe cálculo de adiantamento gerado após a data da rescisão cancelada do funcionário.")
-                    qtdeProcessos += 1
-                End If
-                If ExisteCalcDecTercGeradoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res"))) Then
-                    Resultado.AddMensagem("Existe cálculo de 13º gerado após a data da rescisão cancelada do funcionário.")
-                    qtdeProcessos += 1
+                If Not TypeOf dadosReinteg.GetColumn("DataRescisao_Res") Is DBNull Then
+                    If ExisteMesFolhaFechadoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res")), msg) Then
+                        Resultado.AddMensagem(msg)
+                        qtdeProcessos += 1
+                    End If
+                    If ExisteCalcFeriasGeradoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res"))) Then
+                        Resultado.AddMensagem("Existe cálculo de férias geradas após a data da rescisão cancelada do funcionário.")
+                        qtdeProcessos += 1
+                    End If
+                    If ExisteAdiantGeradoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res"))) Then
+                        Resultado.AddMensagem("Existe cálculo de adiantamento gerado após a data da rescisão cancelada do funcionário.")
+                        qtdeProcessos += 1
+                    End If
+                    If ExisteCalcDecTercGeradoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res"))) Then
+                        Resultado.AddMensagem("Existe cálculo de 13º gerado após a data da rescisão cancelada do funcionário.")
+                        qtdeProcessos += 1
+                    End If
                 End If
 
             End With
