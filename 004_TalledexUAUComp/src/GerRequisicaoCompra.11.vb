@@ -207,7 +207,7 @@ Partial Public Class GerRequisicaoCompra
                     parameter = pedidos.Where.TearOff.DtPedido_ped
                     parameter.UseParameter = False
                     parameter.Operator = WhereParameter.Operand.LessEqual
-                    parameter.Value = "'" + Replace(dataFim, "'", "''") + "'"
+                    parameter.Value = "DATEADD(MILLISECOND, -3, DATEADD(DAY, DATEDIFF(DAY, 0, '" + Replace(dataFim, "'", "''") + "') + 1, 0))"
                     .Query.AddWhereParemeter(parameter)
                 End If
 
