@@ -44,8 +44,8 @@ Partial Public Class GerRequisicaoCompra
                 .Query.AddResultColumn("Qtde_pedsi * COALESCE(PrecoOrc_Temp, 0)", "Total")
 
                 .Query.AddResultColumn("COALESCE(PrecoOrc_Temp, 0)", "Preco_Temp")
-                .Query.AddResultColumn("COALESCE(CasaDecPreco_Ped, 0)", "CasaQtde")
-                .Query.AddResultColumn("COALESCE(CasaDecQtde_Ped, 0)", "CasaPreco")
+                .Query.AddResultColumn("COALESCE(CasaDecQtde_Ped, 0)", "CasaQtde")
+                .Query.AddResultColumn("COALESCE(CasaDecPreco_Ped, 0)", "CasaPreco")
                 .Query.AddResultColumn("Descr_obr")
                 .Query.AddResultColumn("Desc_emp")
                 .Query.AddResultColumn("Num_ReqComp")
