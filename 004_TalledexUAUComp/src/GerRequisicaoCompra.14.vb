@@ -320,7 +320,7 @@ Partial Public Class GerRequisicaoCompra
 
             reqCompras.loadDefaultView(strQuery.ToString)
 
-            Return (reqCompras.GetColumn("QtdeAprovacao") > 0)
+            Return (reqCompras.RowCount <> 0 AndAlso reqCompras.GetColumn("QtdeAprovacao") > 0)
 
         Catch ex As Exception
             Throw
