@@ -208,11 +208,11 @@ Partial Public Class GerRequisicaoCompra
                     While Not dtbItens.DefaultView.EOF
                         posStr = InStr(dtbItens.QtdeCot_temp, ",")
                         If posStr > 0 Then
-                            ' Only text with a comma is checked. The digits after the comma go
-                            ' through Dbl and back to text, and anything beyond casasDecQtde
+                            ' Only text with a comma is checked. Of the digits after the comma,
+                            ' anything beyond casasDecQtde
                             ' places must be zero. For example, "1,235" with 2 places keeps "5"
                             ' and fails, while "1,2500" keeps "00" and passes.
-                            If Dbl(Mid(CStr(Dbl(Mid(dtbItens.QtdeCot_temp, posStr + 1))), casasDecQtde + 1)) > 0.0 Then
+                            If Dbl(Mid(Mid(dtbItens.QtdeCot_temp, posStr + 1), casasDecQtde + 1)) > 0.0 Then
 
                                 If dados.Origem_ReqComp = TipoOrigemRequisicao.Contrato_Vendas_Desmembrar OrElse
                                     dados.Origem_ReqComp = TipoOrigemRequisicao.Contrato_Vendas_NScomercial Then
@@ -236,7 +236,7 @@ Partial Public Class GerRequisicaoCompra
                         If posStr > 0 Then
                             ' Same rule as the quantity check, using casasDecPreco. For example,
                             ' "10,1234" with 3 places keeps "4" and fails.
-                            If Dbl(Mid(CStr(Dbl(Mid(dtbItens.PrecoOrc_temp, posStr + 1))), casasDecPreco + 1)) > 0.0 Then
+                            If Dbl(Mid(Mid(dtbItens.PrecoOrc_temp, posStr + 1), casasDecPreco + 1)) > 0.0 Then
                                 If dados.Origem_ReqComp = TipoOrigemRequisicao.Contrato_Vendas_Desmembrar OrElse dados.Origem_ReqComp = TipoOrigemRequisicao.Contrato_Vendas_NScomercial Then
                                     ' A requisição de compra foi gerada a partir de um contrato de vendas
                                     ' Então, o cálculo das casas decimais é efetuado com base nas configurações da requisição de compra
