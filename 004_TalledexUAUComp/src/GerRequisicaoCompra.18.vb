@@ -281,6 +281,7 @@ Partial Public Class GerRequisicaoCompra
         objResult.Mensagem = $"A requisicao {infoReqComp.Num_ReqComp} da empresa {infoReq.Pedido.Empresa_ped} e obra {infoReq.Pedido.Obra_ped}," +
                              $" não pôde ser gerada corretamente. Existe item sem vínculo ao planejamento. " + vbCrLf +
                              "Tente novamente, e caso persista entre em contato com o suporte!"
+        objResult.Sucesso = False
 
         GoTo Saida
       End If
