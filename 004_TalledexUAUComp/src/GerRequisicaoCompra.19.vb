@@ -30,6 +30,7 @@ Partial Public Class GerRequisicaoCompra
         Dim itemPedSi As ItemPedSI
         Dim rsVinculoPedSi As New List(Of ItemPedSIInfo)
         Dim ListaAlteracaoItem As New List(Of EnumAlteracaoitemRequisicao)
+        Dim houveAlteracao As Boolean
         Dim itemPedidoSi As ItemPedSIInfo
 
         Try
@@ -70,6 +71,7 @@ Partial Public Class GerRequisicaoCompra
                 Dim itemTemp = New ItensCot_tempInfo
                 Dim dadosVinculoPedidoSi As New List(Of ItemPedSIInfo)
                 comentarioAlt = ""
+                ListaAlteracaoItem.Clear()
                 ' An item whose insumo is not on the order leaves the view at EOF and is skipped
                 ' entirely.
                 iteRsTemp.DefaultView.Find(" Insumo_temp =  '" & objItemComparacao.ItensCotTemp.Insumo_temp & "'")
@@ -139,14 +141,13 @@ Partial Public Class GerRequisicaoCompra
                     End If
                     'Alteração da quantidade de um item com planejamento vinculado.
                     dadosVinculoPedidoSi = infoReq.ListaVinculos
-                    ' Edited links are matched by NumItemPedido, while stored links are matched by
-                    ' ItemPed_Temp. Both must identify the same order item for the comparison to
-                    ' mean anything.
+                    ' Edited and stored links are both matched by the item's insumo (Insumo_pedsi),
+                    ' so both sides identify the same order item.
                     dadosVinculoPedidoSi = (From item In dadosVinculoPedidoSi.AsEnumerable
-                                            Where item.Item_pedsi = objItemComparacao.NumItemPedido
+                                            Where item.Insumo_pedsi = itemTemp.Insumo_temp
                                             Select item).ToList
                     Dim vinculoPedidoSi = (From item In rsVinculoPedSi
-                                           Where item.Item_pedsi = objItemComparacao.ItensCotTemp.ItemPed_Temp).ToList
+                                           Where item.Insumo_pedsi = itemTemp.Insumo_temp).ToList
 
                     existeVinculoSi = False
                     'Compara se o número de vinculos é diferente
@@ -189,6 +190,7 @@ Partial Public Class GerRequisicaoCompra
                     ' validation this clears the list for this item and every later item. Those
                     ' items are then neither saved, commented nor relinked.
                     If msgValidacao <> "" Then ListaAlteracaoItem.Clear()
+                    If ListaAlteracaoItem.Count <> 0 Then houveAlteracao = True
                     'Adiciona o comentário de alteração da requisição, caso tenha existido a alteração
 
                     If ListaAlteracaoItem.Where(Function(x) x <> EnumAlteracaoitemRequisicao.VinculoPL).Count <> 0 Then
@@ -202,10 +204,9 @@ Partial Public Class GerRequisicaoCompra
                     End If
 
                     If ListaAlteracaoItem.Where(Function(x) x = EnumAlteracaoitemRequisicao.VinculoPL).Count <> 0 Then
-                        ' All stored links of the item are deleted before the checks below run. An
-                        ' Exit Sub inside the loop therefore leaves the item with only the links
-                        ' inserted up to that point.
-                        ObjPedido.ExcluirItemPedSIPorItemPed(itemTemp.Empresa_temp, itemTemp.Obra_temp, itemTemp.NumPedido_temp, itemTemp.Insumo_temp, itemTemp.ItemPed_Temp)
+                        ' All links are checked before the stored links of the item are deleted. An
+                        ' Exit Sub inside the loop therefore leaves the stored links untouched.
+                        Dim vinculosInserir As New List(Of ItemPedSIInfo)
                         For Each itemPedidoSiInfo In dadosVinculoPedidoSi
                             Dim itensInsumos = New Insumos
                             Dim objItemPedSi = New ItemPedSI
@@ -219,7 +220,7 @@ Partial Public Class GerRequisicaoCompra
                             itensInsumos.Query.Load("AND")
 
                             ' A link whose insumo is not found under that company and obra is
-                            ' dropped. It was already deleted above and is not inserted again.
+                            ' dropped. It is deleted below and is not inserted again.
                             If itensInsumos.RowCount > 0 Then
 
                                 ' The unit conversion and the pending-plan check run only when
@@ -248,10 +249,14 @@ Partial Public Class GerRequisicaoCompra
                                 ' fresh control number on every insert.
                                 itemPedidoSiInfo.NumPedido_pedsi = itemTemp.NumPedido_temp
                                 itemPedidoSiInfo.ItemPed_pedsi = itemTemp.ItemPed_Temp
-                                itemPedidoSiInfo.Num_PedSi = ObjNumControl.GeraNumControl("ITEMPEDSI", 0)
-                                'Inserir o vinculo
-                                ObjItensPedido.InserirItemPedSiNoItemDoPedido(itemPedidoSiInfo)
+                                vinculosInserir.Add(itemPedidoSiInfo)
                             End If
+                        Next
+                        ObjPedido.ExcluirItemPedSIPorItemPed(itemTemp.Empresa_temp, itemTemp.Obra_temp, itemTemp.NumPedido_temp, itemTemp.Insumo_temp, itemTemp.ItemPed_Temp)
+                        For Each itemPedidoSiInfo In vinculosInserir
+                            itemPedidoSiInfo.Num_PedSi = ObjNumControl.GeraNumControl("ITEMPEDSI", 0)
+                            'Inserir o vinculo
+                            ObjItensPedido.InserirItemPedSiNoItemDoPedido(itemPedidoSiInfo)
                         Next
 
                     End If
@@ -265,7 +270,7 @@ Partial Public Class GerRequisicaoCompra
             ' This runs when any item in the whole loop recorded a change. It confirms the order
             ' still has planning links, and a failure is added to msgValidacao without undoing
             ' what was saved.
-            If ListaAlteracaoItem.Count <> 0 Then
+            If houveAlteracao Then
                 If OCotacao.ValidaPedidoGerado(infoReq.Pedido.Empresa_ped, infoReq.Pedido.Obra_ped, infoReq.Pedido.Cod_ped) = False Then
                     resultadoValidacao.Mensagem = "A requisicao " & infoReq.NumRequisicaoGerada & " da empresa " & infoReq.Pedido.Empresa_ped & " e obra " & infoReq.Pedido.Obra_ped & ", não pôde ser gerada corretamente. Existe item sem vínculo ao planejamento. " & vbCrLf & "Tente novamente, e caso persista entre em contato com o suporte!"
                     msgValidacao &= resultadoValidacao.Mensagem & vbCrLf & vbCrLf
