@@ -118,10 +118,10 @@ Partial Public Class GerRequisicaoCompra
                                                                            itemReq.Obs_ServTemp,
                                                                            item.ItensCotServTemp.Obs_ServTemp,
                                                                            localAltItem) & vbNewLine & vbNewLine
-                        ' Observacao is never added to listaAlt. An observation-only change is
-                        ' therefore not validated, not written and not recorded; it is saved only
-                        ' together with another change.
+                        ' Observacao is added to listaAlt, so an observation-only change is
+                        ' validated, written and recorded like the other changes.
                         itemReq.Obs_ServTemp = If(item.ItensCotServTemp.Obs_ServTemp, "")
+                        listaAlt.Add(EnumAlteracaoitemRequisicao.Observacao)
                     End If
 
                     If item.ItensCotServTemp.TipoFrete_ServTemp <> Dbl(itemServpedTemp.GetColumn("TipoFrete_ServTemp")) Then
