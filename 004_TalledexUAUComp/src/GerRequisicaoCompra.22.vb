@@ -280,10 +280,10 @@ Partial Public Class GerRequisicaoCompra
                                              INNER JOIN RequisicaoCompra
                                                 ON ReqFatDireto_ReqComp = Num_rfd
                                                    AND Empresa_ReqComp = Empresa_rfd
-                                                   AND Contrato_rfd = Contrato_rfd
+                                                   AND Contrato_rfd = {3}
                                               WHERE Empresa_ReqComp = {0}
                                                 AND Obra_ReqComp = '{1}'
-                                                AND Num_ReqComp IN({2})", empresa, Replace(obra, "'", "''"), listaRequisicoes))
+                                                AND Num_ReqComp IN({2})", empresa, Replace(obra, "'", "''"), listaRequisicoes, contrato))
 
             If ReqFatDireto.RowCount > 0 Then
                 ' Only the first row is read. If the listed requisitions already point to
