@@ -405,6 +405,8 @@ Partial Public Class GerRequisicaoCompra
 						Else
 							strSQL.AppendLine(" AND (RequisicaoCompra.Origem_ReqComp In (" & strOrigens & ") And ISNULL(Num_jrfd,0) > 0) ")
 						End If
+					ElseIf strRequisicoesSemFatDireto <> "" Then
+						strSQL.AppendLine(strRequisicoesSemFatDireto & ")")
 					End If
 				Else
 					strSQL.AppendLine($" AND (RequisicaoCompra.Origem_ReqComp In ({origemRequisicao})) ")
