@@ -267,7 +267,8 @@ Partial Public Class GerRequisicaoCompra
 	                        ON ItensCotServ_temp.Empresa_ServTemp = EmpObras.Empresa
 		                        AND ItensCotServ_temp.Obra_ServTemp = EmpObras.Obra
 		                        AND ItensCotServ_temp.NumPedido_ServTemp = EmpObras.Numero
-                        WHERE ItensCotServ_temp.Excluido_Servtemp = 0
+                        WHERE COALESCE(ItensCotServ_temp.Cotacao_ServTemp,0) = 0
+                        AND ItensCotServ_temp.Excluido_Servtemp = 0
                         AND ItensCotServ_temp.Estagio_ServTemp = 0) AS TabItens ", empresaObraPedidoReq.TrimEnd(","c).Replace("'", "''")))
 
             ' Sorts the combined rows outside TabItens by the material column names, which are the
