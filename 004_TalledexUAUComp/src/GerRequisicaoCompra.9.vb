@@ -90,6 +90,7 @@ Partial Public Class GerRequisicaoCompra
 		                            AND ItensCotServ_temp.Obra_ServTemp = RequisicaoCompra.Obra_ReqComp
 		                            AND ItensCotServ_temp.NumPedido_ServTemp = RequisicaoCompra.NumPed_ReqComp
                             WHERE ItensCotServ_temp.Excluido_Servtemp = 0
+                            AND COALESCE(ItensCotServ_temp.Cotacao_ServTemp, 0) = 0
                             AND ItensCotServ_temp.Estagio_ServTemp = 0
                             AND ItensCotServ_temp.Empresa_ServTemp = {8}
                             AND ItensCotServ_temp.Obra_ServTemp = '{9}'
