@@ -14,7 +14,7 @@ Partial Public Class GerRequisicaoCompra
     Private WithEvents _DadosRequisicaoCompra As New Repositorio.RequisicaoCompra
     Private Shared Property _RespostaConfirmaAlteracaoDatasFatDireto As Byte
 
-    Public Function InserirRequisicaoCompra(ByVal Info As Repositorio.RequisicaoCompraInfo) As Short
+    Public Function InserirRequisicaoCompra(ByVal Info As Repositorio.RequisicaoCompraInfo) As Integer
         Try
             'Atribui valor para o Num_ReqComp do próximo número da requisição que será inserido
             Dim _DadosReqComp As New Repositorio.RequisicaoCompra
@@ -41,9 +41,7 @@ Partial Public Class GerRequisicaoCompra
             _DadosReqComp = New Repositorio.RequisicaoCompra
             _DadosReqComp.Insert(Info)
 
-            ' CShort throws OverflowException once the number passes 32767, although
-            ' Num_ReqComp is assigned as an Integer.
-            Return CShort(Info.Num_ReqComp)
+            Return Info.Num_ReqComp
 
         Catch ex As Exception
             Throw
@@ -157,7 +155,8 @@ Partial Public Class GerRequisicaoCompra
     ''' </summary>
     Private Function RetornaStringConsultaTotalItensCot_temp(ByVal empresaObra As String) As String
         Try
-            Return "     SELECT ItensCot_temp.Empresa_temp," & _
+            Return " SELECT Empresa_temp, Obra_temp, NumPedido_temp, SUM(Total) AS Total FROM (" & _
+                   "     SELECT ItensCot_temp.Empresa_temp," & _
                    "           ItensCot_temp.Obra_temp," & _
                    "           ItensCot_temp.NumPedido_temp," & _
                    "           SUM(CAST((QtdeCot_temp * PrecoOrc_temp) AS NUMERIC(18, 2))) AS Total" & _
@@ -177,7 +176,8 @@ Partial Public Class GerRequisicaoCompra
                    "         ON Empresa_ServTemp = EmpObr.empresa " & _
                    "        AND Obra_ServTemp = EmpObr.Obra " & _
                    "      WHERE Excluido_Servtemp = 0 " & _
-                   "   GROUP BY Empresa_ServTemp, Obra_ServTemp, NumPedido_ServTemp "
+                   "   GROUP BY Empresa_ServTemp, Obra_ServTemp, NumPedido_ServTemp " & _
+                   " ) AS TotaisItens GROUP BY Empresa_temp, Obra_temp, NumPedido_temp "
 
         Catch ex As Exception
             Throw
