@@ -279,7 +279,9 @@ Public Class GerRequisicaoEstoque
             Return resultado
 
         Catch ex As Exception
-            transac.RollbackTransaction()
+            If transac IsNot Nothing Then
+                transac.RollbackTransaction()
+            End If
             Throw
         End Try
     End Function
