@@ -1094,7 +1094,7 @@ Public Class GerReserva
                     rstReservas = MetodosGerais.RetornaDataSet(ConsultarDadosControleReserva(ObjUnidadePer.Empresa_unid, ObjUnidadePer.Prod_unid, ObjUnidadePer.NumPer_unid, CStr(CInt(EnumStatusReserva.Ativa)) & "," & CStr(CInt(EnumStatusReserva.AtivaConfirmada))).DefaultView, "Reserva").Tables(0)
                     If rstReservas.Rows.Count > 0 Then
                         'se  existe uma reserva ativa 
-                        If rstReservas.Rows(0)("status_rsv") = CInt(EnumStatusReserva.AtivaConfirmada) Then
+                        If rstReservas.Select("Status_rsv = " & CInt(EnumStatusReserva.AtivaConfirmada)).Length > 0 Then
                             ResultadoDeExecucao.AddMensagem("Não é possível inserir uma reserva na fila, pois já existe uma reserva ativa confirmada para essa personalização desse produto!")
                             ResultadoDeExecucao.Sucesso = False
                         Else
@@ -1123,7 +1123,7 @@ Public Class GerReserva
                     If reserva.Status_rsv = GerReserva.EnumStatusReserva.FilaDeReserva Then
                         ' A NULL FilaDeReserva_obrv is treated the same as false: the obra does
                         ' not allow a queue.
-                        If Not String.IsNullOrEmpty(rowObra.Item("FilaDeReserva_obrv")) Then
+                        If Not String.IsNullOrEmpty(rowObra.Item("FilaDeReserva_obrv").ToString()) Then
                             If Not rowObra.Item("FilaDeReserva_obrv") Then
                                 ResultadoDeExecucao.AddMensagem("A obra da reserva não trabalha com fila de reserva!")
                                 ResultadoDeExecucao.Sucesso = False
