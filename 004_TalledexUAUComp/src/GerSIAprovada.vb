@@ -113,10 +113,6 @@ Partial Public Class GerSiAprovada
             ' A value of 0 keeps the destination item in the same process as the source.
             If NumProcGerado = 0 Then NumProcGerado = InfoSiAp.NumProc_itsi
 
-            ' The reduced source item is written before anything is created or summed on the
-            ' destination.
-            AtualizarItemProcSI(InfoSiAp, 0)
-
             ''''''''''''Transferindo para a SIPend
 
             Dim itemProcSINovo As New ItemProcSIInfo
@@ -155,6 +151,10 @@ Partial Public Class GerSiAprovada
                 False) Then
                 Return False
             End If
+
+            ' The reduced source item is written before anything is created or summed on the
+            ' destination.
+            AtualizarItemProcSI(InfoSiAp, 0)
 
             Dim infoItemProcSI As New ItemProcSI
             ' If the destination already holds this input under the generated process, the amount
