@@ -360,7 +360,7 @@ Imports System.Text
 
                             infoSiSaida.Preco_sisai = infoSiSaida.Preco_sisai - 0.01
                             infoSiSaida.Total_sisai = infoSiSaida.Preco_sisai
-                            diferenca = diferenca - 0.01
+                            diferenca = Math.Round(diferenca - 0.01, 2)
 
                             infoSiSaida.Total_sisai = FormatNumber(infoSiSaida.Total_sisai, 2)
                             infoSiSaida.Preco_sisai = FormatNumber(infoSiSaida.Preco_sisai, 2)
@@ -391,7 +391,7 @@ Imports System.Text
 
                             infoSiSaida.Preco_sisai = infoSiSaida.Preco_sisai - 0.01
                             infoSiSaida.Total_sisai = infoSiSaida.Preco_sisai
-                            diferenca = diferenca - 0.01
+                            diferenca = Math.Round(diferenca - 0.01, 2)
 
                             infoSiSaida.Total_sisai = FormatNumber(infoSiSaida.Total_sisai, 2)
                             infoSiSaida.Preco_sisai = FormatNumber(infoSiSaida.Preco_sisai, 2)
@@ -431,7 +431,7 @@ Imports System.Text
 
                             infoSiSaida.Preco_sisai = infoSiSaida.Preco_sisai + 0.01
                             infoSiSaida.Total_sisai = infoSiSaida.Preco_sisai
-                            diferenca = diferenca - 0.01
+                            diferenca = Math.Round(diferenca - 0.01, 2)
 
                             infoSiSaida.Total_sisai = FormatNumber(infoSiSaida.Total_sisai, 2)
                             infoSiSaida.Preco_sisai = FormatNumber(infoSiSaida.Preco_sisai, 2)
@@ -460,7 +460,7 @@ Imports System.Text
 
                             infoSiSaida.Preco_sisai = infoSiSaida.Preco_sisai + 0.01
                             infoSiSaida.Total_sisai = infoSiSaida.Preco_sisai
-                            diferenca = diferenca - 0.01
+                            diferenca = Math.Round(diferenca - 0.01, 2)
 
                             infoSiSaida.Total_sisai = FormatNumber(infoSiSaida.Total_sisai, 2)
                             infoSiSaida.Preco_sisai = FormatNumber(infoSiSaida.Preco_sisai, 2)
@@ -972,6 +972,8 @@ Imports System.Text
                 .Where.NumProc_ireq.Value = processo
                 .Where.Ins_ireq.Value = insumo
                 .Where.Qtde_ireq.Value = 0
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(SELECT Obra_req FROM Requisicoes WHERE Empresa_req = Empresa_ireq AND NumRequisicao_req = NumRequisicao_ireq)", _
+                                            Data.SqlDbType.VarChar, WhereParameter.Operand.Igual, obra)
                 .Query.DeleteFromQuery()
 
                 Return True
@@ -1378,6 +1380,8 @@ Imports System.Text
                               From SiSaida
                               Where Empresa_sisai = {0}
                               And NumSai_sisai = {1} ", empresa, numSaida))
+
+            sql1.ExecuteSql(SQL.ToString)
 
 
         Catch ex As Exception
