@@ -352,7 +352,7 @@ Imports System.Text
             ' Calcula Saldo Recebimentos não Conciliadas até a data
             intPosicaoTexto = InStr(strTransfCredNCompAteDt, "B" & strBanco.PadLeft(4, CChar("0")) & " C" & strConta.PadLeft(20))
             'Soma no saldo bancário real as transferências não direcionadas
-            If Left(strTransfDebNCompAteDt, 3) <> " B-" Then
+            If Left(strTransfCredNCompAteDt, 3) <> " B-" Then
                 dblRecNConcilAteData += IIf(intPosicaoTexto > 0, Mid(strTransfCredNCompAteDt, intPosicaoTexto + 29, 12), 0)
             Else
                 dblRecNConcilAteData += IIf(intPosicaoTexto > 0, Mid(strTransfCredNCompAteDt, intPosicaoTexto + 30, 12), 0)
