@@ -119,16 +119,16 @@ Public Class GerSeguranca
 
   Public Function ConsultaMaquinaAtivaAD(ByVal dominio As String) As Boolean
     Try
-      Dim entry As New DirectoryEntry("LDAP://" + dominio)
-      Dim queryFilter As String = "(&(objectClass=computer)(objectCategory=computer)(name=" & Dns.GetHostName() & "))"
-      Dim searcher As New DirectorySearcher(entry, queryFilter)
-      searcher.PropertiesToLoad.Add("cn")
-      searcher.PropertiesToLoad.Add("name")
-      searcher.Sort.PropertyName = "name"
+      Using entry As New DirectoryEntry("LDAP://" + dominio)
+        Dim queryFilter As String = "(&(objectClass=computer)(objectCategory=computer)(name=" & Dns.GetHostName() & "))"
+        Using searcher As New DirectorySearcher(entry, queryFilter)
+          searcher.PropertiesToLoad.Add("cn")
+          searcher.PropertiesToLoad.Add("name")
+          searcher.Sort.PropertyName = "name"
 
-      searcher.FindOne()
-
-      Return True
+          Return searcher.FindOne() IsNot Nothing
+        End Using
+      End Using
 
     Catch ex As Exception
       If ex.GetType Is GetType(NullReferenceException) Then
@@ -543,7 +543,7 @@ Public Class GerSeguranca
       ' Converte o fluxo de memória para uma string
       Encriptar = Convert.ToBase64String(MStream.ToArray())
     Catch ex As Exception
-      Encriptar = ex.Message
+      Throw
     End Try
 
   End Function
@@ -579,7 +579,7 @@ Public Class GerSeguranca
       ' Converte o fluxo de memória para uma string
       Desencriptar = codificacao.GetString(MStream.ToArray())
     Catch ex As Exception
-      Desencriptar = ex.Message
+      Throw
     End Try
 
   End Function
