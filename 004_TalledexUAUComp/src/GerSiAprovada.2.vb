@@ -349,6 +349,7 @@ Partial Public Class GerSiAprovada
                 If valorAT <= 0 Then
                     Exit While
                 Else
+                    ValorATransferir = valorAT
                     itensContSi.MoveNext()
                 End If
 
