@@ -190,6 +190,7 @@ Partial Public Class GerSiAprovada
             Using dao As New SqlClientEntity
                 dao.ExecuteSql(Sql.ToString)
             End Using
+            Return True
         Catch ex As Exception
             Throw
         Finally
@@ -347,6 +348,7 @@ Partial Public Class GerSiAprovada
             With New ItemProcSI
                 .Insert(InfoDados)
             End With
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
