@@ -396,6 +396,7 @@ Partial Public Class GerSiAprovada
                 ' CROSS APPLY with GROUP BY yields no row when no AdContSiMed row matches, so such
                 ' links are left unchanged; ISNULL only turns a sum of all-null values into 0. The
                 ' update covers every link of the contract, not only the current one.
+                strSQL.Clear()
                 strSQL.Append($"UPDATE vam
                              SET vam.Valor_AdMed = ISNULL(acsm.total, 0)
                              FROM VincAdiantMedicao AS vam
@@ -456,6 +457,7 @@ Partial Public Class GerSiAprovada
                 enitiy.ExecuteSql(strSQL.ToString)
             End Using
 
+            strSQL.Clear()
             strSQL.Append("DELETE FROM AdContSi ")
             strSQL.Append(" WHERE ")
             strSQL.AppendFormat("{0} = {1} AND ", Repositorio.AdContsi.ColumnNames.Empresa_AdSi, Empresa)
