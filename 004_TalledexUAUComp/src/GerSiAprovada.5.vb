@@ -531,6 +531,7 @@ Partial Public Class GerSiAprovada
                 Case TipoAtualizacao.subtrairValor
                     PrecoAtualizado = PrecoAtual - TotalAlterar
                 Case TipoAtualizacao.atualizarValor
+                    PrecoAtualizado = TotalAlterar
             End Select
 
             Return PrecoAtualizado
