@@ -390,6 +390,7 @@ Partial Public Class GerSiAprovada
     ''' </summary>
     Public Function RetornarSaldoAdiantamento(ByVal IDsadContSiDest As List(Of Integer)) As Double
         Try
+            If IDsadContSiDest.Count = 0 Then Return 0
 
             Dim sql As String = $"SELECT ISNULL(SUM(acs.Preco_AdSi - ISNULL(acsm.Valor_AdSiMed, 0)), 0) SaldoAdiantamento 
                     FROM AdContSi AS acs
