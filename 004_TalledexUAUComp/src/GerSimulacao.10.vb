@@ -237,7 +237,7 @@ Partial Public Class GerSimulacao
 
             ' Freight is matched on company, quote, supplier and payment condition. This is the
             ' same key the total above uses to decide which freight counts.
-            itenSimulado.Joins.Add("Transporte", JoinParameter.enumJoinType.RightOuter)
+            itenSimulado.Joins.Add("Transporte", JoinParameter.enumJoinType.LeftOuter)
             itenSimulado.Joins("Transporte").Empresa_SimcServ.JoinColumn = "Empresa_Trans"
             itenSimulado.Joins("Transporte").Cotacao_SimcServ.JoinColumn = "Numcot_trans"
             itenSimulado.Joins("Transporte").CodForn_SimcServ.JoinColumn = "CodForn_trans"
