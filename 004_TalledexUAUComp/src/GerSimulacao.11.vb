@@ -248,8 +248,12 @@ Partial Public Class GerSimulacao
                              WHERE Empresa_SimcServ = {0}
                                AND Cotacao_SimcServ = {1}
                                AND NumSimu_SimcServ = {2}
-                               AND Status_SimcServ = 0
-                               AND CodForn_SimcServ = {3}", empresa, cotacao, simulacao, fornecedor))
+                               AND Status_SimcServ = 0", empresa, cotacao, simulacao))
+
+            ' Zero or a negative code lists every supplier.
+            If fornecedor > 0 Then
+                strSql.AppendLine(String.Format(" AND CodForn_SimcServ = {0}", fornecedor))
+            End If
 
             ' In VB, Nothing compares equal to "", so Nothing also skips the site filter. Doubling
             ' the quotes keeps a quote inside the literal.
@@ -259,7 +263,11 @@ Partial Public Class GerSimulacao
 
             strSql.AppendLine("GROUP BY NumCsf_comp")
 
-            Return CDbl(itensSimuladosCsf.LoadSqlRecordset(strSql.ToString(), Nothing, UAUADODB.CommandTypeEnum.adCmdText).Fields("Qtde").Value)
+            Dim rs = itensSimuladosCsf.LoadSqlRecordset(strSql.ToString(), Nothing, UAUADODB.CommandTypeEnum.adCmdText)
+            If rs.EOF Then
+                Return 0
+            End If
+            Return CDbl(rs.Fields("Qtde").Value)
         Catch ex As Exception
             Throw ex
         End Try
