@@ -96,13 +96,13 @@ Partial Public Class GerSimulacao
                             "		 AND [ItensSimuladosConfServ].[Cotacao_SimcServ] = [ComentFornCot].[NumCot_cfc]" & vbNewLine &
                             "		 AND [ItensSimuladosConfServ].[CodForn_SimcServ] = [ComentFornCot].[CodForn_cfc]" & vbNewLine &
                             "         AND ItensSimuladosConfServ.Condicao_SimcServ = ComentFornCot.NumCondPgto_cfc" & vbNewLine &
+                            "         AND ComentFornCot.TipoComent_cfc = 0" & vbNewLine &
                             "       WHERE [ItensSimuladosConfServ].[Empresa_SimcServ] = {0}" & vbNewLine &
                             "         AND [ItensSimuladosConfServ].[Cotacao_SimcServ] = {1}" & vbNewLine &
                             "         AND [ItensSimuladosConfServ].[NumSimu_SimcServ] = {2}" & vbNewLine &
                             "         AND [ItensSimuladosConfServ].[CodForn_SimcServ] = {3}" & vbNewLine &
                             "         AND [ItensSimuladosConfServ].[Obra_SimcServ] = '{4}'" & vbNewLine &
-                            "         AND [ItensEntrega].[NumEnt_ItensEnt] = {5} " & vbNewLine &
-                            "         AND ComentFornCot.TipoComent_cfc = 0", empresa, cotacao, simulacao, codFornecedor, If(obra, String.Empty).Replace("'", "''"), entrega))
+                            "         AND [ItensEntrega].[NumEnt_ItensEnt] = {5} ", empresa, cotacao, simulacao, codFornecedor, If(obra, String.Empty).Replace("'", "''"), entrega))
 
 
             ' This is appended after the main WHERE clause, so it must begin with AND and stay
