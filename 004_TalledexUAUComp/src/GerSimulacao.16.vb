@@ -288,13 +288,14 @@ Partial Public Class GerSimulacao
 
                 If Not result.Sucesso Then
                     TmgrLocal.RollbackTransaction()
+                    _listaAprovForaSequencia = Nothing
                     Return result
                 End If
 
                 TmgrLocal.CommitTransaction()
 
-                ' The list is cleared only after a commit. If approval fails or throws, the field
-                ' keeps its list and the next call on this instance reuses it without recomputing.
+                ' The list is cleared after a commit, and also after a rollback, so the next call
+                ' on this instance never reuses a list from an earlier attempt.
                 _listaAprovForaSequencia = Nothing
 
             End If
@@ -304,6 +305,7 @@ Partial Public Class GerSimulacao
         Catch ex As Exception
 
             TmgrLocal.RollbackTransaction()
+            _listaAprovForaSequencia = Nothing
             Throw
 
         End Try
