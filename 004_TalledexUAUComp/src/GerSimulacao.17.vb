@@ -18,8 +18,7 @@ Partial Public Class GerSimulacao
     ''' <summary>
     ''' This lists the simulations of a quotation, one row per simulation number, ordered by that
     ''' number. With seCotacaoGeral the filter uses NumCotG_sml and codEmpresa drops out of the main
-    ''' WHERE. It is still written into the approval counts below, where it keeps its default of -1
-    ''' if not passed.
+    ''' WHERE. The approval counts below take the company and quotation from each simulation row.
     ''' </summary>
     Private Function RetornaSimulacoesPorCotacaoAPP(Usuario As String, codCotacao As Integer, seCotacaoGeral As Boolean, Optional codEmpresa As Integer = -1) As Repositorio.Simulacoes
         Dim oSimulacoes As New Repositorio.Simulacoes
@@ -126,7 +125,7 @@ Partial Public Class GerSimulacao
                 .AppendLine("                                                Aprovada_Sml, Simulacoes.NumCond_Sml ")
                 .AppendLine("                                 FROM   Simulacoes ")
                 .AppendLine("                                        INNER JOIN Empresas    ON  Empresas.Codigo_emp = Simulacoes.Empresa_sml ")
-                .AppendLine("                                        INNER JOIN Cotacao     ON  Cotacao.Num_Cot = Simulacoes.NumCot_sml ")
+                .AppendLine("                                        INNER JOIN Cotacao     ON  Cotacao.Num_Cot = Simulacoes.NumCot_sml AND Cotacao.Empresa_cot = Simulacoes.Empresa_sml ")
                 .AppendLine("                                        LEFT  JOIN Parcela_cot AS pc ")
                 .AppendLine("                                                               ON  Simulacoes.NumCot_sml = pc.NumCot_parc AND Simulacoes.Empresa_sml = pc.Empresa_parc ")
                 .AppendLine("                                 WHERE ")
@@ -142,8 +141,8 @@ Partial Public Class GerSimulacao
                 ' count". Status 0 always passes. Status 3 passes when another user has approved
                 ' this simulation, or when the quotation has no approval rows at all in this
                 ' company.
-                .AppendLine("                                        AND ((Aprovada_Sml = 0 OR Aprovada_Sml = 3 AND ( SELECT COUNT(*) Qtde from AprovacaoSimulacao AS as1 WHERE as1.NumCot_apsim = " & codCotacao)
-                .AppendLine("                                        AND as1.NumSim_apsim = Simulacoes.Numero_Sml AND as1.Empresa_apsim = " & codEmpresa)
+                .AppendLine("                                        AND ((Aprovada_Sml = 0 OR Aprovada_Sml = 3 AND ( SELECT COUNT(*) Qtde from AprovacaoSimulacao AS as1 WHERE as1.NumCot_apsim = Simulacoes.NumCot_sml ")
+                .AppendLine("                                        AND as1.NumSim_apsim = Simulacoes.Numero_Sml AND as1.Empresa_apsim = Simulacoes.Empresa_Sml ")
                 ' A Nothing user becomes an empty string, and single quotes are doubled so the
                 ' login stays one SQL literal. The numeric parameters are written as integers.
                 .AppendLine($"                          AND as1.UsrAprov_apsim <> '{If(Usuario, String.Empty).Replace("'", "''")}' ")
@@ -151,8 +150,8 @@ Partial Public Class GerSimulacao
                 ' This count is not filtered by simulation number, so one approval of any
                 ' simulation in the quotation stops the zero-count case for all its status 3
                 ' simulations.
-                .AppendLine("                                        OR (Aprovada_Sml = 0 OR Aprovada_Sml = 3 AND ( SELECT COUNT(*) Qtde from AprovacaoSimulacao AS as1 WHERE as1.NumCot_apsim = " & codCotacao)
-                .AppendLine("                                        AND as1.Empresa_apsim = " & codEmpresa)
+                .AppendLine("                                        OR (Aprovada_Sml = 0 OR Aprovada_Sml = 3 AND ( SELECT COUNT(*) Qtde from AprovacaoSimulacao AS as1 WHERE as1.NumCot_apsim = Simulacoes.NumCot_sml ")
+                .AppendLine("                                        AND as1.Empresa_apsim = Simulacoes.Empresa_Sml ")
                 .AppendLine("                                        ) = 0) ) ")
                 .AppendLine("                                         ")
                 .AppendLine("                                 GROUP BY ")
