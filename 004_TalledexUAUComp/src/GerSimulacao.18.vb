@@ -149,6 +149,7 @@ Partial Public Class GerSimulacao
             'Exibe motivo(s) da falha para aprovar/Reprovar
             If Not (Mensagem = String.Empty) Then
                 resultadoValidacao.Sucesso = False
+                resultadoValidacao.LimparMensagem()
                 resultadoValidacao.AddMensagem(Mensagem)
                 Return resultadoValidacao
             End If
@@ -500,8 +501,8 @@ Partial Public Class GerSimulacao
                                                 "Simulação : " & NumeroSimulacao & vbCrLf &
                                                 "Empresa   : " & Empresa & " - " & GerEmpresa.ConsultarEmpresaChave(Empresa).Desc_emp & vbCrLf &
                                                 "Cotação   : " & NumeroCotacao & vbCrLf &
-                                                msgErroPrecoMeta &
-                                                "Motivo(s) : O usuário '" & Usuario & "' não tem alçada suficiente para aprovar o(s) insumo(s):"
+                                                "Motivo(s) : O usuário '" & Usuario & "' não tem alçada suficiente para aprovar o(s) insumo(s):" &
+                                                msgErroPrecoMeta
 
                 ResultadoValidacao.Sucesso = False
                 ResultadoValidacao.Mensagem = msgErroPrecoMeta
