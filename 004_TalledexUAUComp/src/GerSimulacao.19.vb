@@ -64,6 +64,8 @@ Partial Public Class GerSimulacao
                 .AppendLine("	   INNER JOIN PrecoMeta	 ")
                 .AppendLine("			ON PrecoMeta.Num_PrecoMeta = ItensCotPrecoMeta.NumPrecoMeta_ItCotMeta ")
                 .AppendLine("         	   AND PrecoMeta.Insumo_PrecoMeta = InsumosGeral.Cod_ins ")
+                .AppendLine("         	   AND PrecoMeta.Unid_PrecoMeta = ItensCotacao.Unid_item ")
+                .AppendLine("         	   AND (PrecoMeta.TipoPM_PrecoMeta = 1 OR PrecoMeta.DescUf_PrecoMeta = Empresas.UF_emp) ")
                 ' Items whose rounded total is zero are left out. For example, a quantity of 0.004
                 ' at 2 decimal places rounds to 0.
                 .AppendLine(" WHERE (ROUND(ROUND(QtdeSimu_Sim, CasaDecQtde_Cot) * ROUND(Preco_Sim, CasaDecPreco_Cot),2)) > 0 ")
@@ -115,14 +117,15 @@ Partial Public Class GerSimulacao
                 .AppendLine($"		AND Cotacao_Sim = {NumeroCotacao} ")
                 .AppendLine($"		AND NumSimu_Sim = {NumeroSimulacao} ")
                 ' This keeps the second branch disjoint from the first. An item lands here when
-                ' its input has no target in the linked list, or when it does not control target
-                ' prices.
+                ' its input has no target in the linked list for its unit and, for a state target,
+                ' the company's state, or when it does not control target prices.
                 .AppendLine("		AND (ItensSimulados.CodIns_Sim NOT IN( ")
                 .AppendLine("			SELECT Insumo_PrecoMeta FROM PrecoMeta ")
                 .AppendLine($"				 {RetornaScriptJoinPrecoMetaVigente(NumeroCotacao, Empresa, SeCotacaoGeral)}")
                 .AppendLine("		ON ItensCotPrecoMeta.NumPrecoMeta_ItCotMeta = PrecoMeta.Num_PrecoMeta ")
                 .AppendLine($"		WHERE ItensCotPrecoMeta.Empresa_ItCotMeta = {Empresa} ")
-                .AppendLine($"		AND ItensCotPrecoMeta.NumCot_ItCotMeta = {NumeroCotacao}) OR InsumosGeral.ControlaPrecoMeta_Ins = 0) ")
+                .AppendLine($"		AND ItensCotPrecoMeta.NumCot_ItCotMeta = {NumeroCotacao} ")
+                .AppendLine("		AND PrecoMeta.Unid_PrecoMeta = ItensCotacao.Unid_item AND (PrecoMeta.TipoPM_PrecoMeta = 1 OR PrecoMeta.DescUf_PrecoMeta = Empresas.UF_emp)) OR InsumosGeral.ControlaPrecoMeta_Ins = 0) ")
             End With
 
             objPrecoMeta.loadDefaultView(sql.ToString)
