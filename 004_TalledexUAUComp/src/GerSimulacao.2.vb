@@ -70,7 +70,7 @@ Partial Public Class GerSimulacao
                     ' With no user, the stored row is read back so that its confirmation date and
                     ' user are kept. With a user, both are stamped now.
                     If String.IsNullOrEmpty(usuario) Then
-                        simulacaoConf = Me.ConsultarSimulacoesConf(empresa, cotacao, obra, simulacao).GetInfoData()
+                        simulacaoConf = Me.ConsultarSimulacoesConf(empresa, cotacao, obraAtual, simulacao).GetInfoData()
                     Else
                         simulacaoConf.DataConf_Smlc = Now
                         simulacaoConf.UsrConf_Smlc = usuario
