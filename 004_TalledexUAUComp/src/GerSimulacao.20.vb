@@ -101,7 +101,7 @@ Partial Public Class GerSimulacao
 
                 If Not resultado.Sucesso Then
 
-                    resultado.Mensagem = resultado.Mensagem
+                    Tr.RollbackTransaction()
                     Return resultado
 
                 End If
