@@ -157,8 +157,8 @@ Partial Public Class GerSimulacao
                 ' Collects comma-separated quotation numbers and companies from the simulation
                 ' rows, skipping values already in the text. Example: rows (1, 10) and (2, 10)
                 ' give "10" and "1,2".
-                strNumCotacao = strNumCotacao & IIf(InStr(strNumCotacao, CType(objRepSimulacao.GetColumn("NumCot_sml"), String)) = 0, objRepSimulacao.GetColumn("NumCot_sml") & ",", "")
-                strNumEmpresa = strNumEmpresa & IIf(InStr(strNumEmpresa, CType(objRepSimulacao.GetColumn("Empresa_sml"), String)) = 0, objRepSimulacao.GetColumn("Empresa_sml") & ",", "")
+                strNumCotacao = strNumCotacao & IIf(InStr("," & strNumCotacao, "," & CType(objRepSimulacao.GetColumn("NumCot_sml"), String) & ",") = 0, objRepSimulacao.GetColumn("NumCot_sml") & ",", "")
+                strNumEmpresa = strNumEmpresa & IIf(InStr("," & strNumEmpresa, "," & CType(objRepSimulacao.GetColumn("Empresa_sml"), String) & ",") = 0, objRepSimulacao.GetColumn("Empresa_sml") & ",", "")
                 objRepSimulacao.MoveNext()
             Loop
             CType(objRepSimulacao.DefaultView, UAUADODB.RecordsetClass).MoveFirst()
