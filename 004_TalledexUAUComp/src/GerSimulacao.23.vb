@@ -178,6 +178,12 @@ Partial Public Class GerSimulacao
 
 				dados.ExecuteSql(sql)
 
+				If CType(ConsultarSimulacoes(empresa, cotacao, simulacao), _Simulacoes).GetInfoData.Aprovada_Sml <> 0 Then
+					resultadoExe.Sucesso = False
+					resultadoExe.Mensagem = "A simulação " & simulacaoInfo.Numero_Sml & ", da cotação " & simulacaoInfo.NumCot_sml & " não se encontra 3 - Reprovada, não sendo possível reativa-la."
+					Return resultadoExe
+				End If
+
 
 				mensagemComentarioAnexo.AppendLine("Empresa        : " & empresa & " - " & CType(gerEmpresas.ConsultarEmpresaChave(empresa), Repositorio._Empresas).Desc_emp)
 				mensagemComentarioAnexo.AppendLine("Cotação        : " & cotacao)
@@ -218,8 +224,10 @@ Partial Public Class GerSimulacao
 		Try
 
 			' UNION merges material and service items and drops repeated values. Items that
-			' all share one status give a single row.
-			sql.Append($"SELECT Aprovado_Simc AS Aprovado
+			' all share one status give a single row. Statuses other than 0 and 1 are
+			' ordered first, so they are the one returned.
+			sql.Append($"SELECT Aprovado FROM (
+                         SELECT Aprovado_Simc AS Aprovado
                            FROM ItensSimuladosConf 
                           WHERE Empresa_Simc  = {empresa}
                             AND Cotacao_Simc   = {cotacao}
@@ -229,7 +237,8 @@ Partial Public Class GerSimulacao
                            FROM ItensSimuladosConfServ
                           WHERE Empresa_SimcServ = {empresa}
                             AND Cotacao_SimcServ = {cotacao}
-                            AND NumSimu_SimcServ = {simulacao}")
+                            AND NumSimu_SimcServ = {simulacao}) AS StatusConf
+                          ORDER BY CASE WHEN Aprovado IN (0, 1) THEN 1 ELSE 0 END")
 
 			itensSimuladosConf.loadDefaultView(sql.ToString)
 
