@@ -355,7 +355,9 @@ Partial Public Class GerSimulacao
 
             oSimConf.Where.Empresa_Smlc.Value = Empresa
             oSimConf.Where.Numcot_Smlc.Value = Cotacao
-            oSimConf.Where.Numero_Smlc.Value = Simulacao
+            If Simulacao <> -1 Then
+                oSimConf.Where.Numero_Smlc.Value = Simulacao
+            End If
 
             oSimConf.Query.Load()
             Return oSimConf
