@@ -292,7 +292,7 @@ Partial Public Class GerSimulacao
                                      INNER JOIN ComentFornCot ON Empresa_cfc = Empresa_parc 
                                        AND NumCot_cfc = NumCot_parc 
                                        AND CodForn_cfc = CodForn_parc 
-                                     INNER JOIN Simulacoes ON Empresa_sml = Empresa_cfc AND NumCot_sml = NumCot_cfc AND NumCond_Sml = NumCondPgto_cfc
+                                     INNER JOIN Simulacoes ON Empresa_sml = Empresa_cfc AND NumCot_sml = NumCot_cfc AND NumCond_Sml = NumCondPgto_cfc AND Numero_Sml = NumSimu_parc
 									 INNER JOIN SimulacoesConf ON Empresa_Smlc = Empresa_sml AND Numero_Smlc = Numero_Sml AND Numcot_Smlc = NumCot_sml
                                      WHERE Empresa_parc = {0}
                                        AND ObraCot_parc = '{1}'
