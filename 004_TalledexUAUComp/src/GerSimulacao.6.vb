@@ -67,8 +67,8 @@ Partial Public Class GerSimulacao
         End Try
     End Function
     ''' <summary>
-    ''' The INNER JOIN on ItensEntrega drops deliveries that have no items. It also returns the same
-    ''' Entrega row once per item, because the query selects Entrega.* without grouping.
+    ''' The INNER JOIN on ItensEntrega drops deliveries that have no items. DISTINCT returns each
+    ''' Entrega row once, however many items it holds.
     ''' </summary>
     Public Function ConsultarEntregaDoFornecedor(ByVal Empresa As Integer, _
                                                        ByVal Cotacao As Integer, _
@@ -77,7 +77,7 @@ Partial Public Class GerSimulacao
         Try
             Dim EntregaCot As New Repositorio.Entrega()
             Dim query As New System.Text.StringBuilder
-            query.Append("SELECT Entrega.* ")
+            query.Append("SELECT DISTINCT Entrega.* ")
             query.Append(" FROM Entrega ")
             query.Append(" INNER JOIN ItensEntrega ")
             query.Append(" ON Entrega.Num_ent =  ItensEntrega.NumEnt_ItensEnt ")
@@ -350,9 +350,9 @@ Partial Public Class GerSimulacao
                                                                        "           SELECT CodForn_SimcServ AS CodForn_Simc, Obra_SimcServ, Condicao_SimcServ, ROUND(SUM(ROUND(Qtde_ItensEnt * Preco_SimcServ, CasaDecPreco_Cot)), 2) AS Valor, NumEnt_ItensEnt, nome_pes AS nome_forn, " & vbNewLine & _
                                                                        "                  COALESCE(MAX(NumEnt_ItensEnt) OVER(PARTITION BY CodForn_SimcServ, Obra_SimcServ, Condicao_SimcServ), 0)  AS EntregaMaior, TotalEntregas  " & vbNewLine & _
                                                                        "            FROM (" & vbNewLine & _
-                                                                       "                SELECT ROUND(QtdeSimu_SimcServ * (ItensSimuladosConfServ.QtdeSimu_SimcServ / ItensCotacaoServ.QtdeCot_itemServ),CasaDecQtde_Cot) AS Qtde_ItensEnt, " & vbNewLine & _
+                                                                       "                SELECT ROUND(ItensCotacaoServ.QtdeCot_itemServ * (ItensSimuladosConfServ.QtdeSimu_SimcServ / ItensCotacaoServ.QtdeCot_itemServ),CasaDecQtde_Cot) AS Qtde_ItensEnt, " & vbNewLine & _
                                                                        "                       ItensSimuladosConfServ.*, 1 AS NumEnt_ItensEnt, nome_pes," & vbNewLine & _
-                                                                       "                       COALESCE(SUM(ROUND(ROUND(QtdeSimu_SimcServ * (ItensSimuladosConfServ.QtdeSimu_SimcServ / ItensCotacaoServ.QtdeCot_itemServ), CasaDecQtde_Cot) * Preco_SimcServ, 6)) OVER(PARTITION BY CodForn_SimcServ, Obra_SimcServ, Condicao_SimcServ), 0) AS TotalEntregas," & vbNewLine & _
+                                                                       "                       COALESCE(SUM(ROUND(ROUND(ItensCotacaoServ.QtdeCot_itemServ * (ItensSimuladosConfServ.QtdeSimu_SimcServ / ItensCotacaoServ.QtdeCot_itemServ), CasaDecQtde_Cot) * Preco_SimcServ, 6)) OVER(PARTITION BY CodForn_SimcServ, Obra_SimcServ, Condicao_SimcServ), 0) AS TotalEntregas," & vbNewLine & _
                                                                        "                              ROUND(ItensSimuladosConfServ.QtdeSimu_SimcServ *   Preco_SimcServ, 2) precoItem, CasaDecPreco_Cot" & vbNewLine & _
                                                                        "                FROM  ItensSimuladosConfServ" & vbNewLine & _
                                                                        "                INNER JOIN ItensCotacaoServ " & vbNewLine & _
