@@ -82,9 +82,9 @@ Partial Public Class GerSimulacao
                          SELECT CodForn_SimServ AS CodForn_Simc, ' ' as Obra_Simc, Condicao_SimServ AS Condicao_Simc, ROUND(SUM(ROUND(Qtde_ItensEnt * Preco_SimServ, CasaDecPreco_Cot)), 2) AS Valor, 1 AS NumEnt_ItensEnt , nome_pes as nome_forn, 
                                 COALESCE(MAX(NumEnt_ItensEnt) OVER(PARTITION BY CodForn_SimServ, Condicao_SimServ), 0)  AS EntregaMaior, TotalEntregas
                            FROM (
-                               SELECT ROUND(QtdeSimu_SimServ * (ItensSimuladosServ.QtdeSimu_SimServ / ItensCotacaoServ.QtdeCot_itemServ),CasaDecQtde_Cot) AS Qtde_ItensEnt, 
+                               SELECT ROUND(ItensCotacaoServ.QtdeCot_itemServ * (ItensSimuladosServ.QtdeSimu_SimServ / ItensCotacaoServ.QtdeCot_itemServ),CasaDecQtde_Cot) AS Qtde_ItensEnt, 
                                       ItensSimuladosServ.*, 1 AS NumEnt_ItensEnt, nome_pes,
-                                      COALESCE(SUM(ROUND(ROUND(QtdeSimu_SimServ * (ItensSimuladosServ.QtdeSimu_SimServ / ItensCotacaoServ.QtdeCot_itemServ), CasaDecQtde_Cot) * Preco_SimServ, 6)) OVER(PARTITION BY CodForn_SimServ, Condicao_SimServ), 0) AS TotalEntregas,
+                                      COALESCE(SUM(ROUND(ROUND(ItensCotacaoServ.QtdeCot_itemServ * (ItensSimuladosServ.QtdeSimu_SimServ / ItensCotacaoServ.QtdeCot_itemServ), CasaDecQtde_Cot) * Preco_SimServ, 6)) OVER(PARTITION BY CodForn_SimServ, Condicao_SimServ), 0) AS TotalEntregas,
                                       ROUND(ItensSimuladosServ.QtdeSimu_SimServ *   Preco_SimServ, 2) precoItem, CasaDecPreco_Cot
                                 FROM ItensSimuladosServ 
                                 INNER JOIN ItensCotacaoServ 
