@@ -595,7 +595,7 @@ Public Class GerSindicato
                 .Append("           FROM " & TabProvDescDecTerc & vbNewLine)
                 .Append("           INNER JOIN CapacitacaoRH ON Num_CapRH = NumCapRH_Temp " & vbNewLine)
                 .Append("           LEFT JOIN vwProvDesc PD ON PD.CodProvDesc_PD = CodProvDesc_temp   AND PD.NumCapRH_PDFunc = 0 AND PD.CodEmp_PDEmp = 0  " & vbNewLine)
-                .Append("           LEFT JOIN vwProvDesc PDE ON PDE.CodProvDesc_PD = CodProvDesc_temp AND PDE.CodEmp_PDEmp = NumCapRH_Temp AND PDE.NumCapRH_PDFunc = 0 AND PDE.AtInat_PD = 0 " & vbNewLine)
+                .Append("           LEFT JOIN vwProvDesc PDE ON PDE.CodProvDesc_PD = CodProvDesc_temp AND PDE.CodEmp_PDEmp = CapacitacaoRH.Empresa_CapRH AND PDE.NumCapRH_PDFunc = 0 AND PDE.AtInat_PD = 0 " & vbNewLine)
                 .Append("           LEFT JOIN vwProvDesc PDF ON PDF.CodProvDesc_PD = CodProvDesc_temp AND PDF.CodEmp_PDEmp = CapacitacaoRH.Empresa_CapRH AND PDF.NumCapRH_PDFunc = NumCapRH_Temp AND PDF.AtInat_PD = 0 " & vbNewLine)
                 .Append("           WHERE NumCapRH_Temp = " & NumCapRH & vbNewLine)
                 .Append("           AND (CASE WHEN PDE.CodProvDesc_PD IS NULL AND PDF.CodProvDesc_PD IS NULL THEN PD.ContSindical_PD ELSE " & vbNewLine)
