@@ -27,7 +27,7 @@ Public Class GerSubGrupoPat
 
             End With
 
-            oResultado.Sucesso = True
+            oResultado.Sucesso = String.IsNullOrEmpty(oResultado.Mensagem)
 
             Return oResultado
 
