@@ -40,6 +40,7 @@ Public Class GerTabINSS
         Try
             Dim TabelaINSS As New TabINSS
             TabelaINSS.Insert(Info)
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
@@ -50,6 +51,7 @@ Public Class GerTabINSS
         Try
             Dim TabelaINSS As New TabINSS
             TabelaINSS.Alter(Info)
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
@@ -59,6 +61,7 @@ Public Class GerTabINSS
         Try
             Dim TabelaINSS As New TabINSS
             TabelaINSS.Delete(AliquotaINSS, DataInicioVigencia)
+            Return True
         Catch ex As Exception
             Throw ex
         End Try
