@@ -61,8 +61,8 @@ Public Class GerTabelaReferencia
 
             ' Runs after every entry is saved, including when some entries failed validation.
             ' Their codes still count as listed, so matching rows are not removed. The argument
-            ' must be a List(Of DTOTabela) at runtime, since the parameter is declared as List.
-            ExcluirRegistroObsoleto(TabReferencia, Usuario)
+            ' is copied into a List(Of DTOTabela), since the parameter is declared as List.
+            ExcluirRegistroObsoleto(TabReferencia.ToList(), Usuario)
 
             ' Each entry overwrites resultado, so the caller sees only the last entry's validation
             ' outcome.
@@ -194,7 +194,8 @@ Public Class GerTabelaReferencia
             Dim enumTabelas As New EnumTabelaReferencia
 
             Dim codigos As String
-            ' An empty list makes FirstOrDefault return Nothing, so reading TipoTabela throws.
+            ' An empty list has no table type to check, so nothing is removed.
+            If lista.Count = 0 Then Exit Sub
             ' Every entry is taken to share the first entry's TipoTabela; only rows of that type
             ' are checked.
             Dim tabelaIn = lista.FirstOrDefault().TipoTabela
