@@ -68,15 +68,15 @@ Public Class GerTabelaTemporaria
                 Select Case Me.Tipo
                     ' These types take precision and scale, e.g. Tamanho 18 and Escala 2 give
                     ' "NUMERIC (18, 2)".
-                    Case TipoColunaSQL.float, TipoColunaSQL.numeric, TipoColunaSQL.real
+                    Case TipoColunaSQL.numeric
                         sb.AppendFormat("{0} ({1}, {2}) ", Me.TipoColuna, Me.Tamanho, Me.Escala)
                     Case TipoColunaSQL.char, TipoColunaSQL.varchar
                         ' database_default makes the column use the current database's collation
                         ' instead of tempdb's, so it can be compared with columns of that database
                         ' without a collation conflict.
-                        sb.AppendFormat("{0} ({1}) COLLATE database_default ", Me.TipoColuna, Me.Tamanho)
-                    Case TipoColunaSQL.nvarchar, TipoColunaSQL.ntext, TipoColunaSQL.text
-                        sb.AppendFormat("{0} ({1}) ", Me.TipoColuna, Me.Tamanho)
+                        sb.AppendFormat("{0} ({1}) COLLATE database_default ", Me.TipoColuna, If(Me.Tamanho = -1, "MAX", Me.Tamanho.ToString))
+                    Case TipoColunaSQL.nvarchar
+                        sb.AppendFormat("{0} ({1}) ", Me.TipoColuna, If(Me.Tamanho = -1, "MAX", Me.Tamanho.ToString))
                     Case Else
                         sb.AppendFormat("{0} ", Me.TipoColuna)
                 End Select
@@ -212,6 +212,7 @@ Public Class GerTabelaTemporaria
             ' Names and tables are filtered independently, which can return a column of one listed
             ' table that was requested from another. The loop below pairs them exactly.
             sb.AppendFormat("WHERE COLUMN_NAME IN ({0}) AND TABLE_NAME IN ({1}) ", Colunas, tabelas)
+            If ColunasExiste.Count > 0 Then
             Dim BDREAD As New DAL.SqlClientEntity
             Dim rs As UAUADODB.Recordset = BDREAD.LoadSqlRecordset(sb.ToString(), Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
 
@@ -247,6 +248,7 @@ Public Class GerTabelaTemporaria
                 End With
                 rs.MoveNext()
             Loop
+            End If
 
             sb = New Text.StringBuilder
             Dim Sp As String = String.Empty
