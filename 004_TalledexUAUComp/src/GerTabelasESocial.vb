@@ -318,7 +318,7 @@ Public Class GerTabelasESocial
 
             Return resultado
         Catch ex As Exception
-            Return resultado
+            Throw
         End Try
 
     End Function
