@@ -160,7 +160,7 @@ Public Class GerTipoCombustivel
                     Return result
                 End If
 
-                If String.IsNullOrEmpty(infoTipoComb.Descricao_TComb) Then
+                If String.IsNullOrEmpty(Trim(infoTipoComb.Descricao_TComb)) Then
                     result.AddMensagem("A descrição do tipo de combustível não pode ficar em branco!")
                     Return result
                 End If
