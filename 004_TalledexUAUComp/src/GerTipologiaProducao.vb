@@ -1137,7 +1137,7 @@ Public Class GerTipologiaProducao
             End With
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
