@@ -188,8 +188,8 @@ Public Class GerTreinamento
         tipoTreinamento = New TipoTreinamento()
         tipoTreinamento.LoadByPrimaryKey(numTreinamento)
 
-        ' Nothing means no type has this key. SolicitacaoElegivelAoESocial reads the result
-        ' without checking for Nothing, so the request's type must exist.
+        ' Nothing means no type has this key. SolicitacaoElegivelAoESocial treats Nothing as
+        ' not eligible.
         If tipoTreinamento.RowCount = 0 Then Return Nothing
 
         Return tipoTreinamento.GetInfoData
@@ -333,7 +333,7 @@ Public Class GerTreinamento
             Dim sql = New StringBuilder
             With sql
                 .Append(RetornarSQL_SolicitacaoTreinamento())
-                .AppendLine($" WHERE Emp_SolTre IN ({FormatarListaCodigos(codigoEmpresas)})")
+                .AppendLine($" WHERE Emp_SolTre IN ({If(String.IsNullOrEmpty(codigoEmpresas), "0", FormatarListaCodigos(codigoEmpresas))})")
             End With
             Using solicitacao As New SolicitarTreinamento()
                 solicitacao.LoadFromSqlRepository(sql.ToString, Nothing)
@@ -455,7 +455,7 @@ Public Class GerTreinamento
 
         ' The supplied type must be the request's own type. A TipoTreinamentoInfo for another type
         ' number makes the request ineligible instead of being checked against the wrong code.
-        If infoTipoTreinamento.Num_TipTre <> infoSolicitacao.NumTipTre_SolTre Then
+        If IsNothing(infoTipoTreinamento) OrElse infoTipoTreinamento.Num_TipTre <> infoSolicitacao.NumTipTre_SolTre Then
             Return False
         ElseIf infoTipoTreinamento.IsColumnNull("CodTreinaESocial_TipTre") OrElse
                String.IsNullOrEmpty(infoTipoTreinamento.CodTreinaESocial_TipTre) Then
