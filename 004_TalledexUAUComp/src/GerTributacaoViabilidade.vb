@@ -214,6 +214,8 @@ Public Class GerTributacaoViabilidade
     ''' </summary>
     Public Function ExcluirTipoTributacao(ByVal oConfigTributacao As ConfigTributacaoInfo, ByVal strUsuarioLogado As String, ByVal oCategImposto As CategoriasImpostoTributacao) As ResultadoExecucao
 
+        Dim tmgr As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
+
         Try
 
             Dim resultado As New ResultadoExecucao
@@ -238,12 +240,17 @@ Public Class GerTributacaoViabilidade
 
             If validaPermissao.TemPermissao Then
 
+                tmgr.BeginTransaction()
+
                 'primeiro excluir os impostos
                 resultado = ExcluirListaImpostos(oCategImposto, strUsuarioLogado)
 
                 If resultado.Sucesso Then
                     'agora excluir o tipo de tributação
                     ExcluirConfigTribInfo(oConfigTributacao)
+                    tmgr.CommitTransaction()
+                Else
+                    tmgr.RollbackTransaction()
                 End If
 
             Else
@@ -254,6 +261,7 @@ Public Class GerTributacaoViabilidade
             Return resultado
 
         Catch ex As Exception
+            tmgr.RollbackTransaction()
             Throw ex
         End Try
     End Function
