@@ -34,9 +34,11 @@ Public Class GerUauWeb
             If dsRetorno.Tables(0).Rows.Count > 0 Then
                 ' Only the first row's host is used.
                 strRetorno = dsRetorno.Tables(0).Rows(0)("Endereco_huw") & "/PortalUau_Site/AbrePortal.aspx"
+            Else
+                Throw New InvalidOperationException("Nenhuma configuração de portal encontrada para a empresa " & strCodigoEmpresa & ".")
             End If
 
-            ' With no portal row, strRetorno is still empty, so only the query string is returned.
+            ' Here strRetorno holds the portal page; the query string is appended to it.
             strRetorno = strRetorno + "?Empresa=" + System.Web.HttpUtility.UrlEncode(objSeguranca.Encriptar(strCodigoEmpresa))
 
             Return strRetorno
