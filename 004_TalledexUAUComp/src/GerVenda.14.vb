@@ -244,7 +244,7 @@ Partial Public Class GerVenda
 
                 ' One history row is written per sale item, skipping items whose CodPerson_Itv
                 ' is -1. Each row records ultstatus, the same value the units receive below.
-                ' These rows are written even when executar is False.
+                ' These rows are written only when executar is True.
                 Dim venda As ItensVenda
 
                 venda = New ItensVenda()
@@ -266,7 +266,7 @@ Partial Public Class GerVenda
                     historicoAlterarStatusPessoa.UltStatus_hst = ultstatus
 
                     Dim gerPersonalizacoes As GerPersonalizacoes = New GerPersonalizacoes()
-                    gerPersonalizacoes.GravarDadosHitoricoAlteracaoStatusPersonalizacao(historicoAlterarStatusPessoa)
+                    If executar Then gerPersonalizacoes.GravarDadosHitoricoAlteracaoStatusPersonalizacao(historicoAlterarStatusPessoa)
                     venda.DefaultView.MoveNext()
                 Loop
 
