@@ -23,7 +23,7 @@ Partial Public Class GerVenda : Implements IDisposable
         Dim msgParc As New Text.StringBuilder
 
         Try
-            sql.Append("SELECT Empresa_parven FROM SecuritizacaoParcelaVenda ")
+            sql.Append("SELECT Empresa_parven, NumParc_parven, NumParcGer_parven, TipoParc_parven FROM SecuritizacaoParcelaVenda ")
             sql.Append("WHERE Empresa_parven = " & empresa)
             sql.Append("   AND Obra_parven = '" & Replace(obra, "'", "''") & "'")
             sql.Append("   AND NumVend_parven = " & venda)
@@ -140,7 +140,7 @@ Partial Public Class GerVenda : Implements IDisposable
             sql.AppendFormat("	AND Vendas.Obra_Ven = '{0}' ", Replace(Obra, "'", "''"))
             sql.AppendFormat("	AND Vendas.Num_Ven = {0} ", numVenda)
             sql.AppendFormat(
-                    " AND {0} <> (SELECT TOP 1 UltStatus_hst FROM HistStatusPerson ", UltimoStatus)
+                    " AND {0} NOT IN (SELECT TOP 1 UltStatus_hst FROM HistStatusPerson ", UltimoStatus)
             sql.Append(" WHERE HistStatusPerson.NumPer_hst = UnidadePer.NumPer_unid ")
             sql.Append("       AND HistStatusPerson.NumProd_hst = UnidadePer.Prod_unid")
             sql.Append("       And Empresa_hst = Vendas.Empresa_ven ")
@@ -198,7 +198,7 @@ Partial Public Class GerVenda : Implements IDisposable
             sql.AppendFormat("WHERE  VendasRecebidas.Empresa_VRec = {0}", CodigoEmpresa)
             sql.AppendFormat("  AND VendasRecebidas.Obra_VRec = '{0}' ", Replace(Obra, "'", "''"))
             sql.AppendFormat("	AND VendasRecebidas.Num_VRec = {0} ", numVendaRec)
-            sql.AppendFormat("	AND {0} <> (SELECT TOP 1 UltStatus_hst FROM HistStatusPerson", UltimoStatus)
+            sql.AppendFormat("	AND {0} NOT IN (SELECT TOP 1 UltStatus_hst FROM HistStatusPerson", UltimoStatus)
             sql.Append(" WHERE HistStatusPerson.NumPer_hst = UnidadePer.NumPer_unid ")
             sql.Append("       And Empresa_hst = VendasRecebidas.Empresa_VRec ")
             sql.Append("       AND HistStatusPerson.NumProd_hst = UnidadePer.Prod_unid ")
