@@ -28,13 +28,14 @@ Partial Public Class GerVenda
             If objVendasLogParc.DefaultView.EOF Then
 
                 For Each row As DataRow In grupoParcelas.Rows
+                    itemObjVendasLogParc = New VendasLogParcInfo()
                     itemObjVendasLogParc.Empresa_vlp = Short.Parse(parcSelReneg.Rows(0)("Empresa_prc").ToString)
                     itemObjVendasLogParc.Obra_Vlp = parcSelReneg.Rows(0)("Obra_Prc").ToString
                     ' NumVend_prc is parsed as Integer here but as Double for the lookups, so a
                     ' value beyond the Int32 range throws at this point.
                     itemObjVendasLogParc.NumVen_Vlp = Integer.Parse(parcSelReneg.Rows(0)("NumVend_prc").ToString)
                     itemObjVendasLogParc.NumParc_Vlp = Integer.Parse(row("NumParc_pp").ToString)
-                    itemObjVendasLogParc.NumParam_Vlp = objVendasLogParc.NumParam_Vlp
+                    itemObjVendasLogParc.NumParam_Vlp = Integer.Parse(row("NumParam_pp").ToString)
                     itemObjVendasLogParc.Tipo_Vlp = row("Tipo_pp").ToString
                     itemObjVendasLogParc.Valor_Vlp = Double.Parse(row("ValorPar_pp").ToString)
                     itemObjVendasLogParc.Juros_Vlp = Double.Parse(row("Juros_pp").ToString)
@@ -65,10 +66,11 @@ Partial Public Class GerVenda
                     ' ConsultaNumVendaRec receives the same sale keys on every row, and only when
                     ' it returns rows is the row also written to VendRecLogParc.
                     If Not ConsultaNumVendaRec(Double.Parse(parcSelReneg.Rows(0)("NumVend_prc").ToString()), parcSelReneg.Rows(0)("Obra_Prc").ToString(), Short.Parse(parcSelReneg.Rows(0)("Empresa_prc").ToString)).EOF Then
+                        itemObjVendRecLogParc = New VendRecLogParcInfo()
                         itemObjVendRecLogParc.NumVen_Vrl = Integer.Parse(parcSelReneg.Rows(0)("NumVend_prc").ToString)
                         itemObjVendRecLogParc.Obra_Vrl = parcSelReneg.Rows(0)("Obra_Prc").ToString
                         itemObjVendRecLogParc.Empresa_vrl = Short.Parse(parcSelReneg.Rows(0)("Empresa_prc").ToString)
-                        itemObjVendRecLogParc.NumParam_Vrl = objVendasLogParc.NumParam_Vlp
+                        itemObjVendRecLogParc.NumParam_Vrl = Integer.Parse(row("NumParam_pp").ToString)
                         itemObjVendRecLogParc.Tipo_Vrl = row("Tipo_pp").ToString
                         itemObjVendRecLogParc.NumParc_Vrl = Integer.Parse(row("NumParc_pp").ToString)
                         itemObjVendRecLogParc.Valor_Vrl = Double.Parse(row("ValorPar_pp").ToString)
@@ -220,7 +222,7 @@ Partial Public Class GerVenda
             ' Both unions add the paid-off tables to the open ones; UNION drops rows identical in
             ' every column, so a sale with the same values in both tables appears once. The bounds
             ' are sent as month/day/year with no time, so the server must read that order, and the
-            ' upper bound is midnight at the start of dataFim.
+            ' range ends just before midnight at the start of the day after dataFim.
             sql = "SELECT [Num_Ven], [Empresa_ven], [Desc_emp], [Cliente_Ven], [Obra_Ven], [Descr_obr], [Produto_Itv], [CodPerson_Itv],
                             [Descricao_psc], [Ender_obr], [Setor_obr], [Cep_obr], [Cid_obr], [Uf_obr], [Data_Ven], [ValorTot_Ven],
                             [Acrescimo_Ven], [Desconto_Ven], [Status_Ven], [VendaHist].[DataMnt_vhist]
@@ -251,7 +253,7 @@ Partial Public Class GerVenda
                             INNER Join [Obras]       AS [Obras]
                                 On  [Vendas].[Empresa_ven] = [Obras].[Empresa_obr]
                                 And [Vendas].[Obra_Ven] = [Obras].[Cod_obr]
-                    WHERE([VendaHist].[DataMnt_vhist] BETWEEN '" & Format(dataInicio, "MM/dd/yyyy") & "' And  '" & Format(dataFim, "MM/dd/yyyy") & "' ) "
+                    WHERE([VendaHist].[DataMnt_vhist] >= '" & Format(dataInicio, "MM/dd/yyyy") & "' And [VendaHist].[DataMnt_vhist] < '" & Format(dataFim.AddDays(1), "MM/dd/yyyy") & "' ) "
             If statusVenda <> "" Then
                 ' ListaInteirosSql turns the comma list into integers, so "1, 3" filters on two
                 ' statuses and anything that is not an integer throws before the query runs.
