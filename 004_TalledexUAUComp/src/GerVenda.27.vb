@@ -263,6 +263,7 @@ Partial Public Class GerVenda
         Dim posicaoInicioFormato As Integer
         Dim posicaoFinalFormato As Integer
         Dim valorInt As Integer
+        Dim valorFormatado As String = ""
         Dim posicaoInicio As Integer = 1
 
         While ehOPrimeiro
@@ -304,7 +305,8 @@ Partial Public Class GerVenda
                         ' falls back to ddMMyy.
                         If tag = "<data[" Then
                             If formato Is Nothing OrElse formato = "" Then formato = "ddMMyy"
-                            nome = nome.Replace(tagOriginal, Format(Date.Now, formato))
+                            valorFormatado = Format(Date.Now, formato)
+                            nome = nome.Replace(tagOriginal, valorFormatado)
                         Else
                             ' The value is formatted as an integer, so leading zeros come only
                             ' from the format. Account "00123" with "<conta[00000]>" yields
@@ -313,13 +315,15 @@ Partial Public Class GerVenda
                             ' removes the tag.
                             If IsNumeric(valor) Then
                                 valorInt = Convert.ToInt32(valor)
-                                nome = nome.Replace(tagOriginal, Format(valorInt, formato))
+                                valorFormatado = Format(valorInt, formato)
+                                nome = nome.Replace(tagOriginal, valorFormatado)
                             Else
-                                nome = nome.Replace(tagOriginal, "")
+                                valorFormatado = ""
+                                nome = nome.Replace(tagOriginal, valorFormatado)
                             End If
                         End If
 
-                        posicaoInicio = posicaoFinalFormato + 2
+                        posicaoInicio = posicaoTagComFormato + valorFormatado.Length
 
                     Else
 
