@@ -466,9 +466,9 @@ Partial Public Class GerVenda
             objLocalBcoConta.Query.AddWhereParemeter(WhereParameter.Conj.[And], "Conta_cla", SqlDbType.VarChar, WhereParameter.Operand.Equal, conta)
             objLocalBcoConta.Query.Load("AND")
 
-            ' The result is the view's BOF flag after loading with all four filters, not a row
-            ' count.
-            Return objLocalBcoConta.DefaultView.BOF
+            ' The result is the negated BOF flag of the view after loading with all four filters,
+            ' not a row count.
+            Return Not objLocalBcoConta.DefaultView.BOF
         Catch ex As Exception
             Throw ex
         End Try
