@@ -48,7 +48,7 @@ Partial Public Class GerVenda
             localArqBanco.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "NumPadraoCobranca_pcla", SqlDbType.Int, WhereParameter.Operand.Equal, numPadraoCobranca)
             localArqBanco.Query.Load("AND")
 
-            Return localArqBanco.DefaultView.BOF
+            Return Not localArqBanco.DefaultView.EOF
         Catch ex As Exception
             Throw ex
         End Try
