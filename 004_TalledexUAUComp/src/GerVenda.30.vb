@@ -213,8 +213,8 @@ Partial Public Class GerVenda
                         ' Concatenating a Double uses the current culture. With a comma decimal
                         ' separator, 1234.5 becomes "1234,5" and is turned back into "1234.5" for
                         ' SQL.
-                        .Append(", " & IIf(InStr(valorFinanciado, ",") = 0, valorFinanciado, Replace(valorFinanciado, ",", ".")))
-                        .Append(", " & IIf(InStr(valorPreFinanciado, ",") = 0, valorPreFinanciado, Replace(valorPreFinanciado, ",", ".")) & ")")
+                        .Append(", " & IIf(valorFinanciado = -1, "NULL", IIf(InStr(valorFinanciado, ",") = 0, valorFinanciado, Replace(valorFinanciado, ",", "."))))
+                        .Append(", " & IIf(valorPreFinanciado = -1, "NULL", IIf(InStr(valorPreFinanciado, ",") = 0, valorPreFinanciado, Replace(valorPreFinanciado, ",", "."))) & ")")
                     Else
                         ' The no-op assignment lets every optional column below be appended with a
                         ' leading comma.
