@@ -145,7 +145,7 @@ WHERE  VendaHist.Empresa_vhist = {0}
     Public Function GravarComentarioAlteracaoDataHistorico(ByVal empresa As Short, ByVal obra As String, ByVal numeroVenda As Integer, ByVal numeroHistorico As Integer, usuarioLogado As String, dataOriginal As String, dataNova As String) As Boolean
         Try
             Dim originalDiFerenteDaNova As New DateTime(1900, 1, 1)
-            Dim dataConvertida As DateTime = CDate(dataOriginal)
+            Dim dataConvertida As New DateTime(1900, 1, 1)
             ' TryParse overwrites both initial values, so the text always shows the parsed
             ' dates.
             If DateTime.TryParse(dataOriginal, originalDiFerenteDaNova) AndAlso DateTime.TryParse(dataNova, dataConvertida) Then
