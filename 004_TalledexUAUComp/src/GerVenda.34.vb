@@ -145,8 +145,9 @@ Partial Public Class GerVenda
         strSqlTotaisPeloBanco.AppendLine(String.Format("WHERE Empresa_rec = {0} ", empresa))
         strSqlTotaisPeloBanco.AppendLine(String.Format("AND Obra_Rec = '{0}' ", Replace(obra, "'", "''")))
         strSqlTotaisPeloBanco.AppendLine(String.Format("AND NumVend_Rec = {0} ", venda))
-        ' The helper's list goes in as it is, already quoted and separated by commas.
-        strSqlTotaisPeloBanco.AppendLine(String.Format("AND Tipo_rec IN ({0}) ", tipoDeParcelaRecebida))
+        ' The helper's list goes in as it is, already quoted and separated by commas. An empty
+        ' list becomes NULL, which matches no row.
+        strSqlTotaisPeloBanco.AppendLine(String.Format("AND Tipo_rec IN ({0}) ", If(String.IsNullOrEmpty(tipoDeParcelaRecebida), "NULL", tipoDeParcelaRecebida)))
         ' Only the month and year of DtCalReaj_Rec are compared with dtmMes. The day and time of
         ' dtmMes play no part.
         strSqlTotaisPeloBanco.AppendLine(String.Format("AND MONTH(DtCalReaj_Rec) = ({0}) ", Month(dtmMes)))
