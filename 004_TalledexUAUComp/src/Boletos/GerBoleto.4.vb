@@ -118,7 +118,7 @@ Partial Public Class GerBoleto
             sqlPageLimit.AppendLine(" NumVendPrc_Rea")
 
             Dim cteSql As StringBuilder = New StringBuilder($"SELECT TOP {limit} * FROM ({sqlPageLimit.ToString()}) As CONSULTA")
-            cteSql.Append($" WHERE{whereClausule}")
+            cteSql.Append($" WHERE {If(Trim(whereClausule) = "", "1 = 1", whereClausule)}")
 
             Return oRA.LoadSqlRecordset(cteSql.ToString())
 
