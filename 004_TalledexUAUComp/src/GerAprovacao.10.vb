@@ -212,14 +212,6 @@ Partial Public Class GerAprovacao
                                                   ON  (ItensSimulados.CodIns_Sim = InsumosGeral.Cod_Ins)
                                              INNER JOIN Empresas
                                                   ON  Empresas.Codigo_emp = Cotacao.Empresa_cot
-                                             LEFT JOIN ItensCotPrecoMeta
-                                                  ON  ItensCotPrecoMeta.Empresa_ItCotMeta = Cotacao.Empresa_cot
-                                                  AND ItensCotPrecoMeta.NumCot_ItCotMeta = Cotacao.Num_cot
-                                             LEFT JOIN PrecoMeta
-                                                  ON  PrecoMeta.Insumo_PrecoMeta <> InsumosGeral.Cod_ins
-                                                  AND PrecoMeta.Num_PrecoMeta = ItensCotPrecoMeta.NumPrecoMeta_ItCotMeta
-                                                  AND PrecoMeta.Unid_PrecoMeta <> ItensCotacao.Unid_item
-                                                  AND PrecoMeta.DescUf_PrecoMeta <> Empresas.UF_emp
                                       WHERE  (
                                                  ItensSimulados.CodIns_Sim NOT IN (SELECT Insumo_PrecoMeta
                                                                                    FROM   PrecoMeta
