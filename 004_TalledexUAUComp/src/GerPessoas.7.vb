@@ -41,7 +41,7 @@ Partial Public Class GerPessoas
 
 
                                     If Trim(LCase(arrEmailGravado(idx))) = LCase(arrEmail(idxPessoa)) Then
-                                        emailDuplicado = True
+                                        emailPessoaJaCadastrado = False
                                         If codPessoa > -1 Then
                                             If tPessoas.Cod_pes = codPessoa Then
                                                 emailPessoaJaCadastrado = True
@@ -51,6 +51,7 @@ Partial Public Class GerPessoas
                                         End If
 
                                         If Not emailPessoaJaCadastrado Then
+                                            emailDuplicado = True
                                             codigoPessoa = tPessoas.Cod_pes & " - Nome: " & tPessoas.Nome_pes
                                         End If
 
@@ -59,7 +60,7 @@ Partial Public Class GerPessoas
                                 Next
                                 tPessoas.MoveNext()
                             Loop
-                            If Not emailPessoaJaCadastrado And emailDuplicado Then
+                            If emailDuplicado Then
                                 tPessoas.DefaultView.MoveFirst()
                                 msgRetorno += vbCrLf & "O e-mail [" & arrEmail(idxPessoa) & "] já encontra-se cadastrado para a pessoa [Código: " & codigoPessoa & "]. "
                                 ResultadoExecucao.Sucesso = False
