@@ -231,7 +231,7 @@ Partial Public Class GerRequisicaoCompra
                     filtroMestres = pedidos.Where.TearOff.DtPedido_ped
                     filtroMestres.UseParameter = False
                     filtroMestres.Operator = WhereParameter.Operand.LessThanOrEqual
-                    filtroMestres.Value = LiteralTextoConsultaItens(dataFim)
+                    filtroMestres.Value = "DATEADD(MILLISECOND, -3, DATEADD(DAY, DATEDIFF(DAY, 0, " & LiteralTextoConsultaItens(dataFim) & ") + 1, 0))"
                     .Query.AddWhereParemeter(filtroMestres)
 
                 End If
