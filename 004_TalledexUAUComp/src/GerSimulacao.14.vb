@@ -51,7 +51,7 @@ Partial Public Class GerSimulacao
             End If
 
             'Obtém a configuração referente a validação do controle de Preço Meta.
-            Dim booControlaPrecoMeta As Boolean = New GerConfiguracoesUAU().ConsultarConfigGerais("ConfGeral", "WValidaPrecoMetaNaSimulacao", "-1").Equals(1)
+            Dim booControlaPrecoMeta As Boolean = New GerConfiguracoesUAU().ConsultarConfigGerais("ConfGeral", "WValidaPrecoMetaNaSimulacao", "-1").Equals("1")
 
             'Validação do novo processo, que obtem as cotações gerais selecionadas.
             If booControlaPrecoMeta Then
@@ -310,16 +310,6 @@ Partial Public Class GerSimulacao
                 .AppendLine("        ON Empresas.Codigo_emp = Cotacao.Empresa_cot ")
 
                 If booControlaPrecoMeta Then
-                    .AppendLine(" LEFT JOIN (SELECT Empresa AS Empresa_ItCotMeta , CodChave1 AS NumCot_ItCotMeta, ")
-                    .AppendLine("                   CodChave2 AS NumPrecoMeta_ItCotMeta ")
-                    .AppendLine("            FROM dbo.fn_ListChaveAprovacao('" & EscapaAspasSql(sbAprovados.ToString) & "', ',')) AS ItensCotPrecoMeta ")
-                    .AppendLine("       ON ItensCotPrecoMeta.Empresa_ItCotMeta = Cotacao.Empresa_cot AND ")
-                    .AppendLine("          ItensCotPrecoMeta.NumCot_ItCotMeta = Cotacao.Num_cot ")
-                    .AppendLine(" LEFT JOIN PrecoMeta ")
-                    .AppendLine("       ON PrecoMeta.Insumo_PrecoMeta <> InsumosGeral.Cod_ins AND ")
-                    .AppendLine("          PrecoMeta.Num_PrecoMeta = ItensCotPrecoMeta.NumPrecoMeta_ItCotMeta AND ")
-                    .AppendLine("          PrecoMeta.Unid_PrecoMeta <> ItensCotacao.Unid_item AND ")
-                    .AppendLine("          PrecoMeta.DescUf_PrecoMeta <> Empresas.UF_emp ")
                     ' Complement of the first part: items with no target price for their
                     ' quotation, or items that do not control target price.
                     .AppendLine(" WHERE  (ItensSimulados.CodIns_Sim")
@@ -336,14 +326,6 @@ Partial Public Class GerSimulacao
                                                    GROUP BY ItensSimulados.Empresa_SIM, ItensSimulados.NumSimu_sim, ItensSimulados.cotacao_sim) totPreco ")
 
                 Else
-                    .AppendLine(" LEFT JOIN ItensCotPrecoMeta ")
-                    .AppendLine("       ON ItensCotPrecoMeta.Empresa_ItCotMeta = Cotacao.Empresa_cot AND ")
-                    .AppendLine("          ItensCotPrecoMeta.NumCot_ItCotMeta = Cotacao.Num_cot ")
-                    .AppendLine(" LEFT JOIN PrecoMeta ")
-                    .AppendLine("       ON PrecoMeta.Insumo_PrecoMeta <> InsumosGeral.Cod_ins AND ")
-                    .AppendLine("          PrecoMeta.Num_PrecoMeta = ItensCotPrecoMeta.NumPrecoMeta_ItCotMeta AND ")
-                    .AppendLine("          PrecoMeta.Unid_PrecoMeta <> ItensCotacao.Unid_item AND ")
-                    .AppendLine("          PrecoMeta.DescUf_PrecoMeta <> Empresas.UF_emp ")
                     .AppendLine(" WHERE (ItensSimulados.CodIns_Sim")
                     .AppendLine("       NOT IN (SELECT Insumo_PrecoMeta ")
                     .AppendLine("                FROM PrecoMeta ")
