@@ -2940,7 +2940,7 @@ Public Class GerUsuarios
             RegistrarLogEventos.GravarAtencaoWindows("Preenche a lista de usuarios AD que já foram vinculados aos usuarios do UAU", "Sistema UAU")
 
             RegistrarLogEventos.GravarAtencaoWindows("Inicio - For Each", "Sistema UAU")
-            Dim resultados = deSrch.FindAll()
+            Using resultados = deSrch.FindAll()
             ' FindAll runs once and is counted before any row is built. More than 1000 hits aborts
             ' with an ArgumentException asking for a narrower search, which ConsultaUsuariosAD
             ' turns into a message rather than an error.
@@ -3008,6 +3008,7 @@ Public Class GerUsuarios
                     End If
                 End If
             Next
+            End Using
             RegistrarLogEventos.GravarAtencaoWindows("Fim - For Each", "Sistema UAU")
 
             ' Rewinds so callers start at the first row. On an empty set MoveFirst would raise an
@@ -3126,7 +3127,8 @@ Public Class GerUsuarios
             ' Looks the account up by sAMAccountName in the domain. Returns the first OU of its
             ' distinguished name without the "OU=" prefix, in the case stored in AD. Returns an
             ' empty string when the account is not found or sits in no OU.
-            Dim userPrincipal As System.DirectoryServices.AccountManagement.UserPrincipal = System.DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, dominio), System.DirectoryServices.AccountManagement.IdentityType.SamAccountName, usuario)
+            Using contexto As New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, dominio)
+            Using userPrincipal As System.DirectoryServices.AccountManagement.UserPrincipal = System.DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(contexto, System.DirectoryServices.AccountManagement.IdentityType.SamAccountName, usuario)
 
             If userPrincipal IsNot Nothing Then
                 Dim distinguishedName As String = DirectCast(userPrincipal.GetUnderlyingObject(), DirectoryServices.DirectoryEntry).Properties("distinguishedName").Value.ToString()
@@ -3139,6 +3141,8 @@ Public Class GerUsuarios
                     Return matches(0).ToString().Substring(3)
                 End If
             End If
+            End Using
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
