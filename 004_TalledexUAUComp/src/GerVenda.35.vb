@@ -7,8 +7,8 @@ Partial Public Class GerVenda
     ''' </summary>
     Public Function BuscarValoresPagosPeloCliente(empresa As Integer, obra As String, venda As Integer, dtmMes As DateTime) As String
         Dim strSql As New System.Text.StringBuilder()
-        ' The type list is pasted verbatim into the IN clause of the first branch. It must be a
-        ' comma-separated list of quoted types with at least one entry.
+        ' The type list is pasted verbatim into the IN clause of the first branch. An empty list
+        ' becomes NULL, which matches no row.
         Dim tiposParcelas As String = BuscarTiposDeParcelasRecebidasComTipoDeParcelaConfiguradas(empresa, obra)
 
         strSql.AppendLine("SELECT Empresa_rec, Obra_Rec, NumVend_Rec, SUM(TotParcel) AS TotParcel, ")
@@ -127,7 +127,7 @@ Partial Public Class GerVenda
         ' Single quotes are doubled so the project code stays inside the literal.
         strSql.AppendLine(String.Format("AND Obra_Rec = '{0}' ", obra?.Replace("'", "''")))
         strSql.AppendLine(String.Format("AND NumVend_Rec = {0} ", venda))
-        strSql.AppendLine(String.Format("AND Tipo_rec IN ({0}) ", tiposParcelas))
+        strSql.AppendLine(String.Format("AND Tipo_rec IN ({0}) ", If(String.IsNullOrEmpty(tiposParcelas), "NULL", tiposParcelas)))
         ' Only the month and year of dtmMes matter. Any day or time within the month selects the
         ' same payments, matched on DtCalReaj_Rec.
         strSql.AppendLine(String.Format("AND MONTH(DtCalReaj_Rec) = ({0}) ", Month(dtmMes)))
@@ -138,8 +138,8 @@ Partial Public Class GerVenda
         ' picked up by both branches is summed only once in the outer totals.
         strSql.AppendLine(" UNION ")
 
-        ' The variable now holds the list for the second branch. The same rule applies: it needs
-        ' at least one quoted type for the IN clause.
+        ' The variable now holds the list for the second branch. It needs at least one quoted
+        ' type for the IN clause.
         tiposParcelas = BuscarTiposDeParcelasRecebidasConfiguradas(empresa, obra)
         strSql.AppendLine("SELECT DISTINCT Consulta.Empresa_rec, Consulta.Obra_Rec, ")
         strSql.AppendLine("			    Consulta.NumVend_Rec, Consulta.Tipo_Rec, ")
