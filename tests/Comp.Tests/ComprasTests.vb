@@ -114,4 +114,45 @@ Public Class ComprasTests
         Assert.Equal(2, CInt(itens.GetColumn("QuantidadeTotal")))
         Assert.Equal(25.5D, Convert.ToDecimal(itens.GetColumn("Total")))
     End Sub
+
+    ''' <summary>
+    ''' GerSaida.ExcluirItensRequisicaoZerada deletes the zero-quantity items of the process and input only on the
+    ''' requisitions of the given work: the same process number on another work of the company keeps its item.
+    ''' </summary>
+    <Fact>
+    Public Sub ItensZeradosDaRequisicaoExcluidosSoNaObraDada()
+        _banco.Executar("INSERT INTO Requisicoes (Empresa_req, NumRequisicao_req, Obra_req, Tipo_req) VALUES (32760, 76001, 'A7600', 0), (32760, 76002, 'B7600', 0)")
+        _banco.Executar("INSERT INTO ItensRequisicoes (Empresa_ireq, NumRequisicao_ireq, NumItem_ireq, Ins_ireq, NumProc_ireq, Qtde_ireq, NumEst_ireq) VALUES " &
+                        "(32760, 76001, 1, 'I7600', 7, 0, 1), (32760, 76002, 1, 'I7600', 7, 0, 2)")
+
+        Assert.True(New Talledex.UAU.Comp.GerSaida().ExcluirItensRequisicaoZerada(32760, "A7600", 7, "I7600"))
+
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM ItensRequisicoes WHERE Empresa_ireq = 32760 AND NumRequisicao_ireq = 76001")))
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM ItensRequisicoes WHERE Empresa_ireq = 32760 AND NumRequisicao_ireq = 76002")))
+    End Sub
+
+    ''' <summary>
+    ''' GerSiAprovada.TransferirItensContSi with no contract item given: 800 over items of 500 and 400 takes 500 from
+    ''' the first and only the remaining 300 from the second, and the destination gets exactly 800.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferenciaEntreItensDoContratoMoveSoORestanteNoSegundoItem()
+        _banco.Executar("INSERT INTO ItensContSi (Empresa_ItSi, Contrato_ItSi, Item_ItSi, Obra_ItSi, Ins_ItSi, Serv_ItSi, ItemPl_ItSi, Produto_ItSi, ContratoPl_ItSi, Porc_ItSi, Total_ItSi) VALUES " &
+                        "(32762, 7620, 1, 'C7620', 'I7620', 'S7620', '01', 1, 1, 0, 500), (32762, 7620, 2, 'C7620', 'I7620', 'S7620', '01', 1, 1, 0, 400)")
+        Dim origem As New Talledex.UAU.Repositorio.ItemProcSIInfo With {.Empresa_itsi = 32762, .Obra_itsi = "C7620", .Prod_itsi = 1, .Contrato_itsi = 1,
+                                                                        .Item_itsi = "01", .Comp_itsi = "S7620", .InsumoPL_itsi = "I7620"}
+        Dim destino As New Talledex.UAU.Repositorio.SiPendInfo With {.Empresa_si = 32762, .Obra_si = "C7620", .Prod_si = 1, .Contrato_si = 1,
+                                                                     .Item_si = "01", .Comp_si = "S7620", .Ins_si = "I7621"}
+
+        Using siAprovada As New Talledex.UAU.Comp.GerSiAprovada
+            siAprovada.TransferirItensContSi(origem, destino, 7620, 800)
+        End Using
+
+        Dim linhas As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT Ins_ItSi, Item_ItSi, Total_ItSi FROM ItensContSi WHERE Empresa_ItSi = 32762 ORDER BY Ins_ItSi, Item_ItSi", _banco.Conexao)
+            adaptador.Fill(linhas)
+        End Using
+        Assert.Equal({"I7620 1 0", "I7620 2 100", "I7621 1 500", "I7621 2 300"},
+                     linhas.Rows.Cast(Of DataRow)().Select(Function(r) $"{r(0)} {r(1)} {Convert.ToDecimal(r(2)):0}"))
+    End Sub
 End Class

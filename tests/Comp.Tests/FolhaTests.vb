@@ -153,4 +153,37 @@ Public Class FolhaTests
         Assert.True(resultado.Sucesso)
         Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM HistoricoEmpresaEstabelecimento WHERE CodEmp_HistEmpEst = 27900 AND CodObr_HistEmpEst = 'F279A'")))
     End Sub
+
+    ''' <summary>
+    ''' An employee's pay items (GerProventoDesconto.ConsultarProventosDescontosFuncionarios, read by the copy to an
+    ''' employee to tell which items the employee already has) are only that employee's: another employee of the same
+    ''' company holding the same rubric is not listed.
+    ''' </summary>
+    <Fact>
+    Public Sub RubricasDoFuncionarioSaoSoAsDele()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (27900, 'Ana 27900', 0), (27901, 'Rui 27901', 0)")
+        _banco.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH) VALUES (27900, 27900), (27901, 27901)")
+        _banco.Executar("INSERT INTO ProvDesc (CodProvDesc_PD, Descricao_PD, Tipo_PD) VALUES (2790, 'Rubrica 2790', 'P')")
+        _banco.Executar("INSERT INTO ProvDescFunc (CodEmp_PDFunc, CodProvDesc_PDFunc, NumCapRH_PDFunc, AtInat_PDFunc) VALUES " &
+                        "(2790, 2790, 27900, 0), (2790, 2790, 27901, 0)")
+
+        Dim itens = New Talledex.UAU.Comp.GerProventoDesconto().ConsultarProventosDescontosFuncionarios("27900", 2790)
+
+        Assert.Equal(1, itens.RowCount)
+        Assert.Equal(27900, CInt(itens.DefaultView.Fields("NumCapRH_PD").Value))
+    End Sub
+
+    ''' <summary>
+    ''' GerPlanoSaudeProvDesc.VerificarExistenciaPlanoSaudeFerNoCalculo: a vacation code (10904) found only in the
+    ''' vacation calculations (ProvDescFerias) counts as used in calculations.
+    ''' </summary>
+    <Fact>
+    Public Sub RubricaDeFeriasUsadaSoNoCalculoDeFeriasContaComoUtilizada()
+        _banco.Executar("INSERT INTO ProvDescFerias (CodProvDesc_PDFer, NumCapRH_PDFer, DataAnoAq_PDFer, NumFer_PDFer, DataFolha_PDFer, CredDeb_PDFer, Valor_PDFer) " &
+                        "VALUES (10904, 10904, '2024-01-01', 1, '2024-06-01', 'D', 50)")
+        Dim info As New Talledex.UAU.Repositorio.PlanoSaudeProvDescInfo With {.CodPls_PlsPd = 10904, .CodProvDescPD_PlsPd = 10905S, .Tipo_PlsPd = CByte(1), .CodProvDescFer_PlsPd = 10904S}
+        Using ger As New Talledex.UAU.Comp.GerPlanoSaudeProvDesc()
+            Assert.True(ger.VerificarExistenciaPlanoSaudeFerNoCalculo(info))
+        End Using
+    End Sub
 End Class

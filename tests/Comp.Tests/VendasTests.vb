@@ -226,4 +226,38 @@ Public Class VendasTests
         _banco.Executar("INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, ParcType_Rec, TotParc_Rec, GrupoParc_Rec) VALUES (32757, 'G5Q', 1, 4, 'P', 4, 'P', 6, 1), (32757, 'G5Q', 1, 5, 'P', 5, 'P', 6, 1), (32757, 'G5Q', 1, 6, 'P', 6, 'P', 6, 1)")
         Assert.Equal(6, New Talledex.UAU.Comp.GerCustas().RetornarQuantidadeParcelasDoGrupo(32757, "G5Q", 1, "P", 1))
     End Sub
+
+    ''' <summary>
+    ''' 004 GerVenda.ExisteLocalArqBancarioBancoConta: True for a file location linked to the company, bank and
+    ''' account; False for a location that is not linked.
+    ''' </summary>
+    <Fact>
+    Public Sub LocalDeArquivoVinculadoAContaCorrenteExiste()
+        _banco.Executar("INSERT INTO CCorrente (Empresa_banco, Numero_banco, Conta_banco, Descri_banco, Agencia_banco, Tipo_banco) VALUES (3109, 1, 'C3109', 'Banco 3109', '0001', 0)")
+        _banco.Executar("INSERT INTO CCorrenteLocalArquivo (Empresa_cla, Numero_cla, Conta_cla, NumLocArqBancario_cla) VALUES (3109, 1, 'C3109', 4)")
+
+        Dim gerenciador As New Talledex.UAU.Comp.GerVenda
+        Assert.True(gerenciador.ExisteLocalArqBancarioBancoConta(4, 3109, 1, "C3109"))
+        Assert.False(gerenciador.ExisteLocalArqBancarioBancoConta(5, 3109, 1, "C3109"))
+    End Sub
+
+    ''' <summary>
+    ''' 004 GerVenda.GravarHistoricoUnidVendas: a unit of the sale with no status history yet gets its first row
+    ''' (Num_hst 1, the status given); a second call with the same status adds nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub HistoricoDeUnidadeSemHistoricoAnteriorEhGravado()
+        _banco.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Data_Ven, Status_Ven) VALUES (3108, 'HU1', 1, '2026-01-10', 0)")
+        _banco.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (3108, 'HU1', 1, 5, 7)")
+        _banco.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid) VALUES (3108, 5, 7, 'HU1')")
+
+        Dim gerenciador As New Talledex.UAU.Comp.GerVenda
+        For vez = 1 To 2
+            gerenciador.GravarHistoricoUnidVendas(3108, "HU1", 1, 2, "TESTES", Talledex.UAU.Comp.GerVenda.EnumMensagemStatusUnidade.ContasaReceber, True)
+        Next
+
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM HistStatusPerson WHERE Empresa_hst = 3108 AND NumProd_hst = 5 AND NumPer_hst = 7")))
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT Num_hst FROM HistStatusPerson WHERE Empresa_hst = 3108 AND NumProd_hst = 5 AND NumPer_hst = 7")))
+        Assert.Equal(2, CInt(_banco.Consultar("SELECT UltStatus_hst FROM HistStatusPerson WHERE Empresa_hst = 3108 AND NumProd_hst = 5 AND NumPer_hst = 7")))
+    End Sub
 End Class

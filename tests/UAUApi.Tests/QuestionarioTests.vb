@@ -384,4 +384,16 @@ Public Class QuestionarioTests
         Dim observacao = Function(pergunta As Integer) CStr(api.Executar($"SELECT ISNULL(CAST(Observ_Resp AS VARCHAR(20)), '-') + ' ' + CAST(CAST(Peso_Resp AS INT) AS VARCHAR) FROM RespostasQuest WHERE NumForm_Resp = 29520 AND IdentQuest_Resp = 'P29520' AND NumPergForm_Resp = {pergunta}"))
         Assert.Equal({"trinca 3", "- 4"}, {observacao(1), observacao(2)})
     End Sub
+
+    ''' <summary>Deleting a questionnaire deletes its pocket copy and leaves the pocket copy of another questionnaire of the same form.</summary>
+    <Fact>
+    Public Sub QuestionarioExcluidoLevaSoASuaCopiaPocket()
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest) VALUES (29473, 'VISTORIA 7-29473'), (29473, 'VISTORIA 8-29473')")
+        api.Executar("INSERT INTO QuestionarioPocket (NumForm_qtp, Identificador_qtp, UsrCad_qtp, DataCad_qtp) VALUES (29473, 'VISTORIA 7-29473', 'ANA', '2024-03-01'), (29473, 'VISTORIA 8-29473', 'ANA', '2024-03-01')")
+
+        api.Postar("Questionario/ExcluirQuestionario", "{""num_form"":29473,""chave_coment"":""7"",""constante_coment"":""VISTORIA"",""empresa_coment"":29473}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM QuestionarioPocket WHERE NumForm_qtp = 29473")))
+        Assert.Equal("VISTORIA 8-29473", api.Executar("SELECT MAX(Identificador_qtp) FROM QuestionarioPocket WHERE NumForm_qtp = 29473"))
+    End Sub
 End Class
