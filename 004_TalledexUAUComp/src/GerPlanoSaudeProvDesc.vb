@@ -730,14 +730,12 @@ Public Class GerPlanoSaudeProvDesc
         Dim provDescDTer As New ProvDescDTer()
         Dim provDescRescisao As New ProvDescRescisao()
         Dim provDescFerias As New ProvDescFerias()
-        Dim verificar As Boolean
         Try
-            verificar = False
-            If gerCalculo.ConsultaProvDescCalcPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
-            If gerCalculo.ConsultaProvDescCalcMesPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
-            If calcResc.ConsultaProvDescRescisaoPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
-            If gerCalculo.ConsultaProvDescFeriasPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then verificar = True
-            Return verificar
+            If gerCalculo.ConsultaProvDescCalcPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then Return True
+            If gerCalculo.ConsultaProvDescCalcMesPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then Return True
+            If calcResc.ConsultaProvDescRescisaoPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then Return True
+            If gerCalculo.ConsultaProvDescFeriasPorCodigo(infoPlanoSaude.CodProvDescFer_PlsPd).RowCount > 0 Then Return True
+            Return False
         Catch ex As Exception
             Throw
         End Try
