@@ -238,9 +238,8 @@ Public Class GerPlanoSaudeTransferencia
                     planoSaudeTransf.MoveNext()
                 Next
 
-                planoSaudeTransf = ConsultarPlanoSaudeTransfPorNumSeqTransfENumCap(numSeqTra, numCapRH)
+                planoSaudeTransf.Rewind()
                 For i = 1 To planoSaudeTransf.RowCount
-
                     Dim planoSaudeBenef As New Repositorio.PlanoSaudeBeneficiarios
                     planoSaudeBeneficiarioInfo = New Repositorio.PlanoSaudeBeneficiariosInfo
                     ' Loads the beneficiary by plan and beneficiary code. Its end date is then
