@@ -31,15 +31,14 @@ Partial Public Class GerProcessoPagamento
                 dvp.Query.Load()
 
                 Dim info As Parc_ProcInfo
-                Dim parcelasIncluidas As New List(Of String)
+                Dim parcelasIncluidas As New HashSet(Of Short)
                 listaContasPagar = dvp.GetToList(Of ContasPagasInfo)()
 
                 Do While Not dvp.UAURecordset.EOF
-                    If parcelasIncluidas.Contains(dvp.NumParc_Pag.ToString()) Then
+                    If Not parcelasIncluidas.Add(dvp.NumParc_Pag) Then
                         dvp.UAURecordset.MoveNext()
                         Continue Do
                     End If
-                    parcelasIncluidas.Add(dvp.NumParc_Pag.ToString())
 
                     info = New Parc_ProcInfo
 
