@@ -26,8 +26,6 @@ Partial Public Class GerProcessoPagamento
 
         Dim rs = New Recordset()
 
-        Dim Unidades As New Dictionary(Of Integer, Integer)
-
         Dim UnidadesProprietarios As New Dictionary(Of Integer, String)
 
         Dim UnidadesPorProduto As New Dictionary(Of Integer, Dictionary(Of Integer, Integer))
@@ -112,8 +110,6 @@ Partial Public Class GerProcessoPagamento
         Dim Unidade As New Repositorio.UnidadePer
 
         Dim rs = New Recordset()
-
-        Dim Unidades As New Dictionary(Of Integer, Integer)
 
         Dim UnidadesProprietarios As New Dictionary(Of Integer, String)
 
