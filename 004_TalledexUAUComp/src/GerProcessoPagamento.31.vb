@@ -280,8 +280,8 @@ Partial Public Class GerProcessoPagamento
                                     AND DadosProcParam.EmpresaProcPaiReemb_ProcPar IS NULL")
 
             ' Nothing and Date.MinValue both mean "no limit". With both limits the range is
-            ' inclusive at each end. With only a start limit that limit is included; with only an
-            ' end limit the comparison is strict, so a payment dated exactly on it is left out. Any date filter also drops rows whose
+            ' inclusive at each end. A start limit alone is inclusive. An end limit alone is strict,
+            ' so a payment dated exactly on it is left out. Any date filter also drops rows whose
             ' DtPagParc_Proc is NULL, because comparisons with NULL are never true.
             If Not IsNothing(dataInicioProrrogacao) AndAlso Not IsNothing(dataFimProrrogacao) AndAlso dataInicioProrrogacao <> Date.MinValue AndAlso dataFimProrrogacao <> Date.MinValue Then
                 strSqlRetorno.AppendLine("                                        AND (DtPagParc_Proc BETWEEN @dataInicioProrrogacao AND @dataFimProrrogacao)")
