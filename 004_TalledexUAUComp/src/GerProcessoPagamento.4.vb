@@ -301,7 +301,7 @@ Partial Public Class GerProcessoPagamento
             ' "DV" and current "V" for Data gives Desaprovando, and previous "" and current "D"
             ' gives Aprovando. For a value outside the three members the character stays "",
             ' Contains("") is true, and SemAcao is returned. Null arguments throw.
-            If (valorAnteior.Contains(caractere) AndAlso valorAtual.Contains(caractere)) OrElse (Not valorAnteior.Contains(caractere) AndAlso Not valorAtual.Contains(caractere)) Then
+            If valorAnteior.Contains(caractere) = valorAtual.Contains(caractere) Then
                 Return StatusAprovacaoParcela.SemAcao
             End If
             If valorAnteior.Contains(caractere) And Not valorAtual.Contains(caractere) Then
