@@ -5,9 +5,6 @@ Imports Talledex.UAU.DAL
 
 Partial Public Class GerProcessoPagamento
 
-    ' Set by GravarDVQ from blnAtualizaAnexo for the duration of the antecipado update.
-    Private atualizaAnexoAntecipado As Boolean = True
-
     Public Function DesaprovarPermissaoDvqQtde(ByVal usrConfirmou As String, ByVal codigoEmpresa As Integer _
                                                   , ByVal codigoObra As String, ByVal numeroProcesso As Integer _
                                                   , ByVal numeroParcela As Integer) As Boolean
@@ -170,7 +167,8 @@ Partial Public Class GerProcessoPagamento
     Private Sub AtualizarDVQProcessoPagamentoParaAntecipado(ByVal usrConfirmou As String, ByVal codigoEmpresa As Integer _
     , ByVal codigoObra As String, ByVal numeroProcesso As Integer _
     , ByVal numeroParcela As Integer, ByVal operacao As EnumPermissaoUAU _
-    , ByVal tipoProcesso As TipoOrigemProcesso, ByVal Adiantamento As Boolean)
+    , ByVal tipoProcesso As TipoOrigemProcesso, ByVal Adiantamento As Boolean _
+    , Optional ByVal atualizaAnexo As Boolean = True)
 
         Dim proc_Docum As New GerAnexo()
         Dim mensagem As New StringBuilder
@@ -193,7 +191,7 @@ Partial Public Class GerProcessoPagamento
                         mensagem.Append("O campo antecipado do processo foi alterado." & vbNewLine)
                         mensagem.Append("Valor antigo: não antecipado" & vbNewLine)
                         mensagem.Append("Novo valor: antecipado")
-                        If atualizaAnexoAntecipado Then
+                        If atualizaAnexo Then
                             SyncLock proc_Docum
                                 ' The comment and its link are keyed by "PROCESSO <number>-<obra>" in
                                 ' upper case. The note records the old and new antecipado value.
@@ -390,14 +388,9 @@ Partial Public Class GerProcessoPagamento
                             If Me.AprovarPermissaoDvqQtde(usrConfirmou, parcela.codigo_empresa, parcela.codigo_obra, parcela.numero_processo, parcela.numero_parcela) Then
                                 ' Runs only after the flag update affected a row. Inside this
                                 ' branch aprovaDVQ is always "A", so Inclusao is always passed.
-                                atualizaAnexoAntecipado = blnAtualizaAnexo
-                                Try
-                                    AtualizarDVQProcessoPagamentoParaAntecipado(usrConfirmou, parcela.codigo_empresa, parcela.codigo_obra, parcela.numero_processo _
+                                AtualizarDVQProcessoPagamentoParaAntecipado(usrConfirmou, parcela.codigo_empresa, parcela.codigo_obra, parcela.numero_processo _
                                                                                                                              , parcela.numero_parcela, IIf("a".Equals(aprovaDVQ.ToLower), EnumPermissaoUAU.Inclusao, EnumPermissaoUAU.Exclusao) _
-                                                                                                                             , parcela.tipo_DocProcesso, CType(parcela.adiantamento_parcela, Boolean))
-                                Finally
-                                    atualizaAnexoAntecipado = True
-                                End Try
+                                                                                                                             , parcela.tipo_DocProcesso, CType(parcela.adiantamento_parcela, Boolean), blnAtualizaAnexo)
                             Else
                                 Return False
                             End If
