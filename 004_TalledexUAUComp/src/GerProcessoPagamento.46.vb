@@ -465,8 +465,6 @@ Partial Public Class GerProcessoPagamento
 
             Return New List(Of Dados_ProcInfo)
         Catch ex As Exception
-            ' Any failure is passed on to the caller, so it is never mistaken for "nothing
-            ' found".
             Throw
         End Try
     End Function
