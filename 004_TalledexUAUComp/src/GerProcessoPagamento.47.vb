@@ -19,8 +19,6 @@ Partial Public Class GerProcessoPagamento
             Return New List(Of Repositorio.Parc_ProcInfo)
 
         Catch ex As Exception
-            ' Errors propagate to the caller, so a failed query is not taken for a group with no
-            ' installments.
             Throw
         End Try
     End Function
