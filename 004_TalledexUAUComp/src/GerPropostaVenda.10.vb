@@ -218,7 +218,6 @@ Partial Public Class GerPropostaVenda
                 strSQL &= $"WHERE NumProp_Ptcpp = {numProposta}; "
             End If
 
-            ' Any failure is passed on to the caller as an exception.
             oPixTransacaoCobParcelasProposta.ExecuteSql(strSQL)
         Catch ex As Exception
             Throw
@@ -237,7 +236,6 @@ Partial Public Class GerPropostaVenda
         Try
             Dim oPixTransacaoCob As New PixTransacaoCob
             ' The SQL is built by a separate public function so it can also be taken as text.
-            ' This Sub passes any execution error on to the caller.
             Dim strSQL As String = AtualizarStatusPixTransacaoCobPropostaSQL(numProposta, novoStatus, usuario, numParc, numParcGer, tipo)
 
             oPixTransacaoCob.ExecuteSql(strSQL)
