@@ -332,9 +332,7 @@ Partial Public Class GerPropostaVenda
             End With
 
             ' The total is read from the aggregate column, which keeps the name ValComissao_pcs.
-            Dim valorTotal As Object = PropostaComissao.DefaultView.Fields("ValComissao_pcs").Value
-            If valorTotal Is Nothing OrElse IsDBNull(valorTotal) Then Return 0
-            Return CDbl(valorTotal)
+            Return MetodosGerais.Dbl(PropostaComissao.DefaultView.Fields("ValComissao_pcs").Value)
         Catch ex As Exception
             Throw
         End Try
