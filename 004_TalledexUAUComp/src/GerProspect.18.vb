@@ -440,7 +440,6 @@ Partial Public Class GerProspect
 
         Dim i As Integer
         Dim j As Integer
-        Dim blnIgnorarEsteproposta As Boolean
         Dim aListaEmailProspects() As String
         Dim encontrouProspectDuplicado As Boolean
 
@@ -465,9 +464,8 @@ Partial Public Class GerProspect
                     odtsProstect = ConsultarProspectContendoParteDoEmail(aListaEmails(i))
                     'Verifica se existia um ou mais e-mails duplicados.
                     If odtsProstect.RowCount > 0 Then
-                        ' Both flags start over for each input address so that one address's
+                        ' The flag starts over for each input address so that one address's
                         ' result does not decide the next.
-                        blnIgnorarEsteproposta = False
                         encontrouProspectDuplicado = False
                         While Not odtsProstect.DefaultView.EOF
                             aListaEmailProspects = Split(odtsProstect.Email_ppt, ";")
@@ -477,9 +475,7 @@ Partial Public Class GerProspect
                                     ' saved, so no row is excluded; otherwise a row with the
                                     ' prospect's own number is not reported as a duplicate of
                                     ' itself.
-                                    If (numProspect > -1 AndAlso odtsProstect.Num_ppt = numProspect) Then
-                                        blnIgnorarEsteproposta = True
-                                    Else
+                                    If Not (numProspect > -1 AndAlso odtsProstect.Num_ppt = numProspect) Then
                                         encontrouProspectDuplicado = True
                                         strNumProspect = odtsProstect.Num_ppt & " - " & odtsProstect.Nome_ppt
                                     End If
