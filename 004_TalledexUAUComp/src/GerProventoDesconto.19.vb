@@ -456,8 +456,7 @@ Partial Public Class GerProventoDesconto
                             .AvisoPrevioTrab.Codigo
                         }
 
-                    ' This list is the previous case's two codes, without
-                    ' SaldoBolsaAuxilioRescisao.
+                    ' The same two codes as the previous case.
                     Case EnProventoDesconto.ENUM_TIPOEVENTO.SalarioRescisaoSemEstagiarioAvisoPrevioTrab
                         Return New List(Of String) From {
                             .SaldoSalarioRescisao.Codigo,
