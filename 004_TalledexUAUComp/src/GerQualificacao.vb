@@ -695,7 +695,6 @@ Public Class GerQualificacao : Implements IDisposable
         Try
             Dim MensagemErroRetorno = ""
             Dim repQualificacao As New QualificacaoRhInfo
-            Dim ValidacaoSucesso As Boolean
             Dim resultadoAtualizacao As New ResultadoExecucao
             resultadoAtualizacao.Sucesso = True
             For Each linha In Listagem
@@ -720,8 +719,7 @@ Public Class GerQualificacao : Implements IDisposable
                             End If
                         End With
                         Dim resultadoGravacao As ResultadoExecucao = GravarQualificacao(repQualificacao, True)
-                        ValidacaoSucesso = resultadoGravacao.Sucesso
-                        If ValidacaoSucesso Then
+                        If resultadoGravacao.Sucesso Then
                             GerarAnexoRegistro(repQualificacao, NomeArquivo, Caminho, Now(), Usuario, Qualificação.CodigoEmpresa)
                         Else
                             resultadoAtualizacao.Sucesso = False
