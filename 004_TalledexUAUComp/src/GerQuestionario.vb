@@ -1921,7 +1921,6 @@ Public Class GerQuestionario
             identQuest = MontarIdentificadorQuestionario(constanteComent, chaveComent, empresaComent)
             transMgr.BeginTransaction()
 
-            ' This removes only the pocket copy of this form for identQuest.
             ExcluirQuestionarioPocket(numForm, identQuest)
             ExcluirRespostasPorQuestionario(numForm, identQuest)
             ExcluirQuestionarioPorChave(numForm, identQuest)
