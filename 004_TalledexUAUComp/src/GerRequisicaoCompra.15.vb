@@ -209,9 +209,8 @@ Partial Public Class GerRequisicaoCompra
                         posStr = InStr(dtbItens.QtdeCot_temp, ",")
                         If posStr > 0 Then
                             ' Only text with a comma is checked. Of the digits after the comma,
-                            ' anything beyond casasDecQtde
-                            ' places must be zero. For example, "1,235" with 2 places keeps "5"
-                            ' and fails, while "1,2500" keeps "00" and passes.
+                            ' anything beyond casasDecQtde places must be zero. For example, "1,235"
+                            ' with 2 places keeps "5" and fails, while "1,2500" keeps "00" and passes.
                             If Dbl(Mid(Mid(dtbItens.QtdeCot_temp, posStr + 1), casasDecQtde + 1)) > 0.0 Then
 
                                 If dados.Origem_ReqComp = TipoOrigemRequisicao.Contrato_Vendas_Desmembrar OrElse
