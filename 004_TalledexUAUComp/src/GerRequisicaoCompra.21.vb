@@ -118,8 +118,6 @@ Partial Public Class GerRequisicaoCompra
                                                                            itemReq.Obs_ServTemp,
                                                                            item.ItensCotServTemp.Obs_ServTemp,
                                                                            localAltItem) & vbNewLine & vbNewLine
-                        ' Observacao is added to listaAlt, so an observation-only change is
-                        ' validated, written and recorded like the other changes.
                         itemReq.Obs_ServTemp = If(item.ItensCotServTemp.Obs_ServTemp, "")
                         listaAlt.Add(EnumAlteracaoitemRequisicao.Observacao)
                     End If
