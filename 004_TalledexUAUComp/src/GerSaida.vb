@@ -1383,7 +1383,6 @@ Imports System.Text
 
             sql1.ExecuteSql(SQL.ToString)
 
-
         Catch ex As Exception
             Throw ex
 
