@@ -28,15 +28,17 @@ Partial Public Class GerSiAprovada
                 Exit Sub
             End If
 
+            Dim blnOrigemComValor As Boolean = rsOrigem.RecordCount <> 0 AndAlso (rsOrigem.Fields("ValorInconsistente_vinc").Value & vbNullString) <> ""
+
             ' Nothing to move when neither side has a pending value.
-            If (rsOrigem.RecordCount = 0 OrElse rsOrigem.Fields("ValorInconsistente_vinc").Value & vbNullString = "") AndAlso (rsDestino.RecordCount = 0 OrElse rsDestino.Fields("ValorInconsistente_vinc").Value & vbNullString = "") Then
+            If Not blnOrigemComValor AndAlso (rsDestino.RecordCount = 0 OrElse rsDestino.Fields("ValorInconsistente_vinc").Value & vbNullString = "") Then
                 Exit Sub
             End If
 
             Dim rsCopia As UAUADODB.Recordset
             ' The origin takes precedence, so when both sides have a value only the origin's
             ' is applied in this call.
-            If rsOrigem.RecordCount <> 0 AndAlso (rsOrigem.Fields("ValorInconsistente_vinc").Value & vbNullString) <> "" Then
+            If blnOrigemComValor Then
                 rsCopia = rsOrigem
             Else
                 rsCopia = rsDestino
