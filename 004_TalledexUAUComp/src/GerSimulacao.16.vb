@@ -286,17 +286,16 @@ Partial Public Class GerSimulacao
 
                 result = dadosAprovSim.AprovarSimulacaoCompra(InfoSimulacao, Confirmacao, Usuario, TipoCotacao, TipoAprovacao, Usuario, cargo, departamento, _listaAprovForaSequencia, tipoConfirmacaoCotServ)
 
+                ' The list serves this attempt only, so the next call on this instance never
+                ' reuses it, whether the approval is committed or rolled back.
+                _listaAprovForaSequencia = Nothing
+
                 If Not result.Sucesso Then
                     TmgrLocal.RollbackTransaction()
-                    _listaAprovForaSequencia = Nothing
                     Return result
                 End If
 
                 TmgrLocal.CommitTransaction()
-
-                ' The list is cleared after a commit, and also after a rollback, so the next call
-                ' on this instance never reuses a list from an earlier attempt.
-                _listaAprovForaSequencia = Nothing
 
             End If
 
