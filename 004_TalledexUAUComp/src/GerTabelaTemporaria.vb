@@ -65,8 +65,9 @@ Public Class GerTabelaTemporaria
             Try
                 Dim sb As New Text.StringBuilder
                 sb.AppendFormat("{0} ", Me.Alias)
+                Dim tamanhoTexto As String = If(Me.Tamanho = -1, "MAX", Me.Tamanho.ToString)
                 Select Case Me.Tipo
-                    ' These types take precision and scale, e.g. Tamanho 18 and Escala 2 give
+                    ' Numeric takes precision and scale, e.g. Tamanho 18 and Escala 2 give
                     ' "NUMERIC (18, 2)".
                     Case TipoColunaSQL.numeric
                         sb.AppendFormat("{0} ({1}, {2}) ", Me.TipoColuna, Me.Tamanho, Me.Escala)
@@ -74,9 +75,9 @@ Public Class GerTabelaTemporaria
                         ' database_default makes the column use the current database's collation
                         ' instead of tempdb's, so it can be compared with columns of that database
                         ' without a collation conflict.
-                        sb.AppendFormat("{0} ({1}) COLLATE database_default ", Me.TipoColuna, If(Me.Tamanho = -1, "MAX", Me.Tamanho.ToString))
+                        sb.AppendFormat("{0} ({1}) COLLATE database_default ", Me.TipoColuna, tamanhoTexto)
                     Case TipoColunaSQL.nvarchar
-                        sb.AppendFormat("{0} ({1}) ", Me.TipoColuna, If(Me.Tamanho = -1, "MAX", Me.Tamanho.ToString))
+                        sb.AppendFormat("{0} ({1}) ", Me.TipoColuna, tamanhoTexto)
                     Case Else
                         sb.AppendFormat("{0} ", Me.TipoColuna)
                 End Select
