@@ -38,7 +38,6 @@ Public Class GerUauWeb
                 Throw New InvalidOperationException("Nenhuma configuração de portal encontrada para a empresa " & strCodigoEmpresa & ".")
             End If
 
-            ' Here strRetorno holds the portal page; the query string is appended to it.
             strRetorno = strRetorno + "?Empresa=" + System.Web.HttpUtility.UrlEncode(objSeguranca.Encriptar(strCodigoEmpresa))
 
             Return strRetorno
