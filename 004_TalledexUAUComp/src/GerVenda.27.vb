@@ -263,7 +263,7 @@ Partial Public Class GerVenda
         Dim posicaoInicioFormato As Integer
         Dim posicaoFinalFormato As Integer
         Dim valorInt As Integer
-        Dim valorFormatado As String = ""
+        Dim valorFormatado As String
         Dim posicaoInicio As Integer = 1
 
         While ehOPrimeiro
@@ -306,7 +306,6 @@ Partial Public Class GerVenda
                         If tag = "<data[" Then
                             If formato Is Nothing OrElse formato = "" Then formato = "ddMMyy"
                             valorFormatado = Format(Date.Now, formato)
-                            nome = nome.Replace(tagOriginal, valorFormatado)
                         Else
                             ' The value is formatted as an integer, so leading zeros come only
                             ' from the format. Account "00123" with "<conta[00000]>" yields
@@ -316,13 +315,12 @@ Partial Public Class GerVenda
                             If IsNumeric(valor) Then
                                 valorInt = Convert.ToInt32(valor)
                                 valorFormatado = Format(valorInt, formato)
-                                nome = nome.Replace(tagOriginal, valorFormatado)
                             Else
                                 valorFormatado = ""
-                                nome = nome.Replace(tagOriginal, valorFormatado)
                             End If
                         End If
 
+                        nome = nome.Replace(tagOriginal, valorFormatado)
                         posicaoInicio = posicaoTagComFormato + valorFormatado.Length
 
                     Else
