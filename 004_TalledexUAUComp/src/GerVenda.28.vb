@@ -466,8 +466,7 @@ Partial Public Class GerVenda
             objLocalBcoConta.Query.AddWhereParemeter(WhereParameter.Conj.[And], "Conta_cla", SqlDbType.VarChar, WhereParameter.Operand.Equal, conta)
             objLocalBcoConta.Query.Load("AND")
 
-            ' The result is the negated BOF flag of the view after loading with all four filters,
-            ' not a row count.
+            ' True when a row matches all four filters.
             Return Not objLocalBcoConta.DefaultView.BOF
         Catch ex As Exception
             Throw ex
