@@ -243,7 +243,7 @@ Public Class GerAprovacoesPendentes
                 Next
 
                 aprovEmpresa = New AprovEmpresa()
-                aprovEmpresa = ConsultarEstruturaAprovacaoEmpObra(String.Join(",", New ArrayList(caso1.Keys).ToArray()))
+                aprovEmpresa = ConsultarEstruturaAprovacaoEmpObra(estruturaAprovEmpresa.casoAprovacaoToString(caso1))
 
 
                 'Adiciona dados na hash table
