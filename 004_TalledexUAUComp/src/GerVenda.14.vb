@@ -245,30 +245,32 @@ Partial Public Class GerVenda
                 ' One history row is written per sale item, skipping items whose CodPerson_Itv
                 ' is -1. Each row records ultstatus, the same value the units receive below.
                 ' These rows are written only when executar is True.
-                Dim venda As ItensVenda
+                If executar Then
+                    Dim venda As ItensVenda
 
-                venda = New ItensVenda()
-                venda.Where.Empresa_itv.Value = empresa
-                venda.Where.Obra_Itv.Value = obra
-                venda.Where.NumVend_Itv.Value = numVenda
-                venda.Where.CodPerson_Itv.Operator = Talledex.UAU.DAL.WhereParameter.Operand.Different
-                venda.Where.CodPerson_Itv.Value = "-1"
-                venda.Query.Load("AND")
-                Do Until venda.DefaultView.EOF
-                    Dim historicoAlterarStatusPessoa As HistStatusPersonInfo = New HistStatusPersonInfo()
-                    historicoAlterarStatusPessoa.NumProd_hst = CInt(venda.DefaultView.Fields("Produto_itv").Value)
-                    historicoAlterarStatusPessoa.NumPer_hst = CInt(venda.DefaultView.Fields("CodPerson_Itv").Value)
-                    historicoAlterarStatusPessoa.Empresa_hst = CShort(venda.DefaultView.Fields("Empresa_itv").Value)
-                    historicoAlterarStatusPessoa.Login_hst = usuario
-                    historicoAlterarStatusPessoa.DtAlt_hst = Date.Now
-                    ' Left caps the note at 50 characters.
-                    historicoAlterarStatusPessoa.Obs_hst = Left("Recebimento de parcelas", 50)
-                    historicoAlterarStatusPessoa.UltStatus_hst = ultstatus
+                    venda = New ItensVenda()
+                    venda.Where.Empresa_itv.Value = empresa
+                    venda.Where.Obra_Itv.Value = obra
+                    venda.Where.NumVend_Itv.Value = numVenda
+                    venda.Where.CodPerson_Itv.Operator = Talledex.UAU.DAL.WhereParameter.Operand.Different
+                    venda.Where.CodPerson_Itv.Value = "-1"
+                    venda.Query.Load("AND")
+                    Do Until venda.DefaultView.EOF
+                        Dim historicoAlterarStatusPessoa As HistStatusPersonInfo = New HistStatusPersonInfo()
+                        historicoAlterarStatusPessoa.NumProd_hst = CInt(venda.DefaultView.Fields("Produto_itv").Value)
+                        historicoAlterarStatusPessoa.NumPer_hst = CInt(venda.DefaultView.Fields("CodPerson_Itv").Value)
+                        historicoAlterarStatusPessoa.Empresa_hst = CShort(venda.DefaultView.Fields("Empresa_itv").Value)
+                        historicoAlterarStatusPessoa.Login_hst = usuario
+                        historicoAlterarStatusPessoa.DtAlt_hst = Date.Now
+                        ' Left caps the note at 50 characters.
+                        historicoAlterarStatusPessoa.Obs_hst = Left("Recebimento de parcelas", 50)
+                        historicoAlterarStatusPessoa.UltStatus_hst = ultstatus
 
-                    Dim gerPersonalizacoes As GerPersonalizacoes = New GerPersonalizacoes()
-                    If executar Then gerPersonalizacoes.GravarDadosHitoricoAlteracaoStatusPersonalizacao(historicoAlterarStatusPessoa)
-                    venda.DefaultView.MoveNext()
-                Loop
+                        Dim gerPersonalizacoes As GerPersonalizacoes = New GerPersonalizacoes()
+                        gerPersonalizacoes.GravarDadosHitoricoAlteracaoStatusPersonalizacao(historicoAlterarStatusPessoa)
+                        venda.DefaultView.MoveNext()
+                    Loop
+                End If
 
                 ' Both tables are updated with the same key, so the units change whether the
                 ' sale is stored in Vendas or in VendasRecebidas. With executar False, the
