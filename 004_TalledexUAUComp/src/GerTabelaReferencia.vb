@@ -60,9 +60,8 @@ Public Class GerTabelaReferencia
             Next
 
             ' Runs after every entry is saved, including when some entries failed validation.
-            ' Their codes still count as listed, so matching rows are not removed. The argument
-            ' is copied into a List(Of DTOTabela), since the parameter is declared as List.
-            ExcluirRegistroObsoleto(TabReferencia.ToList(), Usuario)
+            ' Their codes still count as listed, so matching rows are not removed.
+            ExcluirRegistroObsoleto(TabReferencia, Usuario)
 
             ' Each entry overwrites resultado, so the caller sees only the last entry's validation
             ' outcome.
@@ -184,7 +183,7 @@ Public Class GerTabelaReferencia
 
     End Sub
 
-    Public Sub ExcluirRegistroObsoleto(ByVal lista As List(Of DTOTabela), ByVal usuario As String)
+    Public Sub ExcluirRegistroObsoleto(ByVal lista As IList(Of DTOTabela), ByVal usuario As String)
         Try
             'Esta excluindo não validando para desmarcar como excluido porque resultado existente da versão anterior
             ' não possuia validação 
