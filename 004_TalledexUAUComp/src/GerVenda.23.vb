@@ -17,8 +17,8 @@ Partial Public Class GerVenda
         ' the first row of grupoParcelas, so both tables need at least one row or Rows(0) throws.
         Dim objVendasLogParc As VendasLogParc = New VendasLogParc()
         Dim objVendRecLogParc As VendRecLogParc = New VendRecLogParc()
-        Dim itemObjVendasLogParc As VendasLogParcInfo = New VendasLogParcInfo()
-        Dim itemObjVendRecLogParc As VendRecLogParcInfo = New VendRecLogParcInfo()
+        Dim itemObjVendasLogParc As VendasLogParcInfo
+        Dim itemObjVendRecLogParc As VendRecLogParcInfo
         Dim rst As New UAUADODB.Recordset
 
         Try
