@@ -394,37 +394,6 @@ Public Class GerQuestionario
     End Function
 
     ''' <summary>
-    ''' Método responsável por excluir todos QuestionariosPocket do banco de dados.
-    ''' </summary>
-    ''' <param name="numForm"></param>
-    ''' <remarks></remarks>
-    ''' <history>
-    ''' ID Criação         Observacao
-    ''' 001# 24/09/08      - Criada rotina para excluir o questionário pocket por Nome Formulario.
-    '''                    - A rotina não excluirar o Questionário da Versão Pocket para o Desktop,
-    '''                    pois precisávamos fazer a consulta das repostas para migração para o 
-    '''                    SR, porém, em contrapartida, exclui qualquer questionário da versão Desktop.
-    ''' 7507# 20/10/10     - Remoção da chamada de método de exclusão de respostas e movimentação de dados.
-    ''' </history>
-    Private Sub ExcluirQuestionarioPocketPorNumeroFormulario(ByVal numForm As Int16)
-
-        ' Filters by form only, so every pocket row of the form is removed.
-        Try
-            Using oQuestionarioP As New QuestionarioPocket
-
-                oQuestionarioP.Where.NumForm_qtp.Value = numForm
-
-                oQuestionarioP.Query.DeleteFromQuery()
-
-            End Using
-
-        Catch ex As Exception
-            Throw
-        End Try
-
-    End Sub
-
-    ''' <summary>
     ''' Método responsável por inserir ou alterar o questionário Pocket conforme a chave do mesmo.
     ''' </summary>
     ''' <param name="oQuestPocket"></param>
