@@ -312,7 +312,6 @@ Public Class GerItemProcSI
         Dim insumos As New Insumos
         Dim acompVerba As Double
         Dim vlrAprovado As Double
-        Dim vlrInsumoProc As Double
         Dim vlrUnitArredondAprovado As Double
         Dim vlrDoItemEmEstoque As Double
 
@@ -326,11 +325,10 @@ Public Class GerItemProcSI
 
                 acompVerba = CalcularVerbaSi(dtoItemProcSi)
 
-                vlrInsumoProc = qtdeItemEmEstoque * itemProc.GetColumn("ValUnitProc_item")
+                vlrDoItemEmEstoque = qtdeItemEmEstoque * itemProc.GetColumn("ValUnitProc_item")
                 vlrAprovado = TotalizarAcompInsumoVerba(dtoItemProcSi)
 
                 vlrUnitArredondAprovado = precoAprovado / vlrAprovado
-                vlrDoItemEmEstoque = vlrInsumoProc
 
                 If qtdeItemEmEstoque = 0 Then
                     Return 0
