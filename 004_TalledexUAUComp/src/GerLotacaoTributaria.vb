@@ -222,24 +222,22 @@ Public Class GerLotacaoTributaria
             Else
                 LotacaoTrib.CarregarTodasPorEmpresa(codEmpresa)
                 ' Sorting by FPAS puts equal codes next to each other. After a code is checked,
-                ' the following rows with the same code take the first branch instead of being
+                ' the following rows with the same code reuse that result instead of being
                 ' checked again.
                 LotacaoTrib.Sort = "Fpas_LotTrib ASC"
                 If LotacaoTrib.RowCount > 0 Then
                     msgUsuario.DefinaColunas("Empresa|Obra|Num. Lotacão|Fpas|Observação", "8;8;13;10;30")
                     Do While Not LotacaoTrib.UAURecordset.EOF
                         If Not LotacaoTrib.IsColumnNull("Fpas_LotTrib") Then
-                            ' While codigoFPAS is Nothing, this comparison is not True, so the
-                            ' first row with an FPAS always goes to the Else branch.
-                            If codigoFPAS = LotacaoTrib.Fpas_LotTrib Then
-                                If Not fpasCompativel Then msgUsuario.AdicioneMensagemErroPadraoUAU(String.Format("{0}|{1}|{2}|{3}|{4}", LotacaoTrib.EmpObr_LotTrib, LotacaoTrib.CodObr_LotTrib, LotacaoTrib.Num_LotTrib, LotacaoTrib.Fpas_LotTrib, "A classificação informada ficará incompatível com o FPAS da lotação tributária."))
-                            Else
+                            ' While codigoFPAS is Nothing, this condition is True, so the first
+                            ' row with an FPAS is always checked.
+                            If Not codigoFPAS.HasValue OrElse codigoFPAS.Value <> LotacaoTrib.Fpas_LotTrib Then
                                 codigoFPAS = LotacaoTrib.Fpas_LotTrib
                                 fpasCompativel = compatibilidadeDados.FpasCompativelClassificacaoTributaria(codigoFPAS.Value, codigoClassificacao)
-                                If Not fpasCompativel Then
-                                    infoFPASClassTrib.Sucesso = False
-                                    msgUsuario.AdicioneMensagemErroPadraoUAU(String.Format("{0}|{1}|{2}|{3}|{4}", LotacaoTrib.EmpObr_LotTrib, LotacaoTrib.CodObr_LotTrib, LotacaoTrib.Num_LotTrib, LotacaoTrib.Fpas_LotTrib, "A classificação informada ficará incompatível com o FPAS da lotação tributária."))
-                                End If
+                            End If
+                            If Not fpasCompativel Then
+                                infoFPASClassTrib.Sucesso = False
+                                msgUsuario.AdicioneMensagemErroPadraoUAU(String.Format("{0}|{1}|{2}|{3}|{4}", LotacaoTrib.EmpObr_LotTrib, LotacaoTrib.CodObr_LotTrib, LotacaoTrib.Num_LotTrib, LotacaoTrib.Fpas_LotTrib, "A classificação informada ficará incompatível com o FPAS da lotação tributária."))
                             End If
                         End If
                         LotacaoTrib.MoveNext
