@@ -24,7 +24,7 @@ Partial Public Class GerLicFunc
         Try
             Dim result As New ResultadoExecucao
             Dim objLicFunc As New LicFunc
-            Dim objLicFuncCompara As New LicFuncInfo
+            Dim objLicFuncCompara As LicFuncInfo
             Dim objParametroFolha As New ParametroFolha
             Dim objCalculoFolha As New GerCalculoFolha
             Dim objGerCapacitacao As New GerCapacitacao
