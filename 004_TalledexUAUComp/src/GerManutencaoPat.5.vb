@@ -368,7 +368,7 @@ Partial Public Class GerManutencaoPat
         Dim vlSubtotal As Double = 0
         Dim codPat As String
 
-        Dim resultadoDigitacaoRateio As New ResultadoExecucao
+        Dim resultadoDigitacaoRateio As ResultadoExecucao
         Dim resultadoConsistencia As New ResultadoExecucao
         Try
             RepItensManut = ConsultarSubTotalItensSimuladosConfirmados(CodigoEmpresa, NumeroCotacao, NumeroSimulacao, CodigoFornecedor)
