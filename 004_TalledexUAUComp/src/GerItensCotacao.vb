@@ -514,6 +514,7 @@ Public Class GerItensCotacao
 
             configGeraisOrdenaCot = gerConfiguracoesUAU.ConsultarConfigGeraisPorChave("ConfGeral", "WOrdenaInsumoMapaCotacao")
             configGeraisData = gerConfiguracoesUAU.ConsultarConfigGeraisPorChave("ConfGeral", "WDataEntregaMapaCotacao")
+            Dim ordenaPorItemCot As Boolean = Not configGeraisOrdenaCot.DefaultView.EOF AndAlso configGeraisOrdenaCot.Valor_cfg = 2.0
 
             strSqlDifICMS = "Select CodForn_dic, CodIns_dic, SUM(coalesce(ValorDifICMS_dic, 0)) As DifICMS" &
             " FROM DiferencaICMSCotacao" &
@@ -532,7 +533,7 @@ Public Class GerItensCotacao
             " ItensCotacao.Unid_item As Unid, ItensCotacao.CodForn_item As CodForn, " &
             " ItensCotacao.CondPag_item As CondPag, SUM(QtdeSolicit_item) As Qtde_Sol, SUM(QtdeCot_item) As Qtde," &
             " MAX(ItensCotacao.Preco_item) As Preco, " &
-            " CasaDecQtde_Cot As CasaDecQtde, CasaDecPreco_Cot As CasaDecPreco, SUM(coalesce(DifICMS, 0)) As DifICMS " & If(Not configGeraisOrdenaCot.DefaultView.EOF AndAlso configGeraisOrdenaCot.Valor_cfg = 2.0, ", ItensCotacao.ItemCot_item,", ",")
+            " CasaDecQtde_Cot As CasaDecQtde, CasaDecPreco_Cot As CasaDecPreco, SUM(coalesce(DifICMS, 0)) As DifICMS " & If(ordenaPorItemCot, ", ItensCotacao.ItemCot_item,", ",")
 
             If Not configGeraisData.DefaultView.EOF Then
                 Select Case configGeraisData.Valor_cfg
@@ -583,7 +584,7 @@ Public Class GerItensCotacao
                 strSql &= " And ItensCotacao.CodIns_item = '" & Replace(strCodIns, "'", "''") & "'"
             End If
 
-            strSql &= " GROUP BY ItensCotacao.CodIns_item, InsumosGeral.Descr_ins, ItensCotacao.Unid_item,           ItensCotacao.CodForn_item, ItensCotacao.CondPag_item, ItensCotacao.NForn_item,           CasaDecQtde_Cot, CasaDecPreco_Cot " & If(Not configGeraisOrdenaCot.DefaultView.EOF AndAlso configGeraisOrdenaCot.Valor_cfg = 2.0, ", ItensCotacao.ItemCot_item ", "")
+            strSql &= " GROUP BY ItensCotacao.CodIns_item, InsumosGeral.Descr_ins, ItensCotacao.Unid_item,           ItensCotacao.CodForn_item, ItensCotacao.CondPag_item, ItensCotacao.NForn_item,           CasaDecQtde_Cot, CasaDecPreco_Cot " & If(ordenaPorItemCot, ", ItensCotacao.ItemCot_item ", "")
 
             If Not configGeraisOrdenaCot.DefaultView.EOF Then
 
