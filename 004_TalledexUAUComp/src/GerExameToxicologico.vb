@@ -181,29 +181,17 @@ Public Class GerExameToxicologico
 
     Private Function ExisteOutroExameComCodigo(NumCapRH As Integer, CodigoExame As String, Sequencia As Integer) As Boolean
         Try
-            Dim oOutroFuncionario As New ExameToxicologico
-            With oOutroFuncionario
+            Dim oExames As New ExameToxicologico
+            With oExames
                 .Where.CodigoExame_Etx.Operator = WhereParameter.Operand.Equal
                 .Where.CodigoExame_Etx.Value = CodigoExame
-                .Where.NumCapRH_Etx.Operator = WhereParameter.Operand.NotEqual
-                .Where.NumCapRH_Etx.Value = NumCapRH
                 .Query.Load("AND")
-                If .RowCount > 0 Then Return True
+                While Not .DefaultView.EOF
+                    If .NumCapRH_Etx <> NumCapRH OrElse Sequencia <= 0 OrElse .Sequencia_Etx <> Sequencia Then Return True
+                    .DefaultView.MoveNext()
+                End While
             End With
-
-            Dim oMesmoFuncionario As New ExameToxicologico
-            With oMesmoFuncionario
-                .Where.CodigoExame_Etx.Operator = WhereParameter.Operand.Equal
-                .Where.CodigoExame_Etx.Value = CodigoExame
-                .Where.NumCapRH_Etx.Operator = WhereParameter.Operand.Equal
-                .Where.NumCapRH_Etx.Value = NumCapRH
-                If Sequencia > 0 Then
-                    .Where.Sequencia_Etx.Operator = WhereParameter.Operand.NotEqual
-                    .Where.Sequencia_Etx.Value = Sequencia
-                End If
-                .Query.Load("AND")
-                Return (.RowCount > 0)
-            End With
+            Return False
         Catch ex As Exception
             Throw
         End Try
