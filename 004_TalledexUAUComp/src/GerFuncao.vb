@@ -448,11 +448,8 @@ Public Class GerFuncao
                     resultadoExecucao.Sucesso = True
                 End With
             Else
-                With historicoFuncaoEmpresa
-                    resultadoExecucao.Sucesso = False
-                    resultadoExecucao.Mensagem = "Histórico não encontrado."
-
-                End With
+                resultadoExecucao.Sucesso = False
+                resultadoExecucao.Mensagem = "Histórico não encontrado."
             End If
             Return resultadoExecucao
         Catch ex As Exception
