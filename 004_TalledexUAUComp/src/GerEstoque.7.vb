@@ -26,9 +26,6 @@ Partial Public Class GerEstoque
 
         Dim preco As Decimal = 0
         Dim valDiferenca As Decimal = 0
-        ' Holds the NumProc-InsumoProc key of the current row, which the next row's key is
-        ' compared with.
-        Dim NumProcInsumo As String
         Dim whereInsert As String = ""
         Dim StrInsert As String = ""
 
@@ -76,7 +73,7 @@ Partial Public Class GerEstoque
 
                     ' Looks at the next row to find the end of the data or a change of key. The
                     ' carried difference is reset at either point.
-                    NumProcInsumo = comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value
+                    Dim NumProcInsumo As String = comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value
                     comm.MoveNext()
                     If comm.EOF OrElse comm.Fields("NumProc_sisai").Value & "-" & comm.Fields("InsumoProc_sisai").Value <> NumProcInsumo Then
                         preco = MetodosGerais.Dec(MetodosGerais.ArredN(CDbl(preco + valDiferenca), 2))
