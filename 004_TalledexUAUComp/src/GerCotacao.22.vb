@@ -413,8 +413,6 @@ Partial Public Class GerCotacao
                 .AppendLine("                      ), ")
                 .AppendLine("                      0 ")
                 .AppendLine("                  ) AS ValorTransp")
-                ' The LEFT JOIN of the distinct Transporte keys makes at most one row for each
-                ' item. Every row takes part in the SUM aggregates above.
                 .AppendLine("           FROM   ItensSimulados is1 ")
                 .AppendLine("                  INNER JOIN Simulacoes s ")
                 .AppendLine("                       ON  s.NumCot_sml = is1.cotacao_sim ")
@@ -433,10 +431,6 @@ Partial Public Class GerCotacao
                 .AppendLine("                       AND is1.CodIns_Sim = di.CodIns_dic ")
                 .AppendLine("                       AND is1.Condicao_Sim = di.CondPag_dic ")
                 .AppendLine("                       AND is1.CodForn_Sim = di.CodForn_dic ")
-                .AppendLine("                  LEFT JOIN (SELECT DISTINCT Empresa_Trans, Numcot_trans, CodForn_trans FROM Transporte) t ")
-                .AppendLine("                       ON  t.Empresa_Trans = is1.Empresa_sim ")
-                .AppendLine("                       AND t.Numcot_trans = is1.cotacao_sim ")
-                .AppendLine("                       AND t.CodForn_trans = is1.CodForn_Sim ")
                 .AppendLine("           WHERE ")
                 If seCotacaoGeral Then
                     .AppendLine("                             s.NumCotG_sml = " & codCotacao)
