@@ -47,7 +47,7 @@ Public Class GerCoordTerreno
         End Try
     End Sub
 
-    Private Function ExcluirListaCoordenadas(ByVal ListaDtCoordendas As DataTable) As Boolean
+    Private Sub ExcluirListaCoordenadas(ByVal ListaDtCoordendas As DataTable)
         Try
             Dim infoCoordenada As CoordenadasTerrenoInfo
             For Each Drow As DataRow In ListaDtCoordendas.Rows
@@ -56,13 +56,12 @@ Public Class GerCoordTerreno
                 infoCoordenada.Codigo_CoorTerr = CStr(Drow("Codigo_CoorTerr"))
                 ExcluirCoordenadaTerreno(infoCoordenada)
             Next
-            Return True
         Catch ex As Exception
             ' Any failure is thrown to the caller; rows deleted before the failure stay
             ' deleted.
             Throw
         End Try
-    End Function
+    End Sub
 
     Private Sub ExcluirCoordenadaTerreno(ByVal coordTerrenoInfo As CoordenadasTerrenoInfo)
         Try
@@ -96,7 +95,7 @@ Public Class GerCoordTerreno
 
                 If ListaCoordTerrenoInfo.Count = 0 Then
                     ' An empty new list clears the plot. A failure is thrown to the caller.
-                    resultadoExecucao.Sucesso = ExcluirListaCoordenadas(dtListaCoordenadas)
+                    ExcluirListaCoordenadas(dtListaCoordenadas)
                     Return resultadoExecucao
                 End If
 
@@ -109,10 +108,7 @@ Public Class GerCoordTerreno
                     longitudeGrid = CStr(dr("Longitude_CoorTerr"))
                     If ListaCoordTerrenoInfo.Where(Function(obj) obj.Latitude_CoorTerr = latitudeGrid And obj.Longitude_CoorTerr = longitudeGrid).Count <= 0 Then
                         cordExiste = 1
-                        resultadoExecucao.Sucesso = ExcluirListaCoordenadas(dtListaCoordenadas)
-                        If Not resultadoExecucao.Sucesso Then
-                            Return resultadoExecucao
-                        End If
+                        ExcluirListaCoordenadas(dtListaCoordenadas)
 
                         InserirListaCoordenadas(ListaCoordTerrenoInfo, CodigoTerreno)
                         balancoPreExiste = True
@@ -129,10 +125,7 @@ Public Class GerCoordTerreno
                             latitudeGrid = CStr(dr("Latitude_CoorTerr"))
                             longitudeGrid = CStr(dr("Longitude_CoorTerr"))
                             If Not (latitudeGrid = coordInfo.Latitude_CoorTerr And longitudeGrid = coordInfo.Longitude_CoorTerr) Then
-                                resultadoExecucao.Sucesso = ExcluirListaCoordenadas(dtListaCoordenadas)
-                                If Not resultadoExecucao.Sucesso Then
-                                    Return resultadoExecucao
-                                End If
+                                ExcluirListaCoordenadas(dtListaCoordenadas)
 
                                 InserirListaCoordenadas(ListaCoordTerrenoInfo, CodigoTerreno)
                                 balancoPreExiste = True
