@@ -33,7 +33,6 @@ Partial Public Class GerPessoas
                     If Not Trim(arrEmail(idxPessoa)) = "" Then
                         tPessoas = ConsultarPessoaContendoParteDoEmail(arrEmail(idxPessoa))
                         If tPessoas.RowCount > 0 Then
-                            emailPessoaJaCadastrado = False
                             emailDuplicado = False
                             Do While Not tPessoas.DefaultView.EOF
                                 arrEmailGravado = Split(tPessoas.Email_pes, ";")
