@@ -42,12 +42,9 @@ Partial Public Class GerProcessoPagamento
                     End If
 
                     If gc.ConsultarContratoPl(adiantamento.Empresa_AdCont, adiantamento.Contrato_AdCont).RowCount > 0 Then
-                        exists = False
                         ' exists decides whether the item rows keep ItemCont_AdSi. It becomes True
                         ' when the contract has an item-level link to the planning.
-                        If gc.ConsultarVinculoContratoPorItemAoPlanejamentoPorContrato(adiantamento.Empresa_AdCont, adiantamento.Obra_AdCont, adiantamento.Contrato_AdCont).RowCount > 0 Then
-                            exists = True
-                        End If
+                        exists = gc.ConsultarVinculoContratoPorItemAoPlanejamentoPorContrato(adiantamento.Empresa_AdCont, adiantamento.Obra_AdCont, adiantamento.Contrato_AdCont).RowCount > 0
 
                         For Each itemPL As ItensProcessoPagamento In processo.ListaItensProcesso
                             For Each ConInfo As AdContSiInfo In itemPL.ListaAdContSi()
