@@ -365,10 +365,6 @@ Public Class GerParcela_cot
     Public Function RetornarDadosParcelaAGerar(parcelasOrigem As Object, entrega As Integer) As List(Of DadosProcessoAGerarPorEntregaEParcela)
         Dim instParcCotConf As New ParcCotConf
         Dim instgerSimula As New GerSimulacao
-        ' The notes are declared once, outside the loop, and are reset for each row. When a row's
-        ' lookup finds nothing, that row's notes stay empty.
-        Dim obsPgto As String = ""
-        Dim obsEntrega As String = ""
         Try
             ' parcelasOrigem is late-bound. It must be a two-dimensional array-like object with a
             ' zero-based first dimension and at least 53 columns.
@@ -383,8 +379,10 @@ Public Class GerParcela_cot
                                                                                        CInt(parcelasOrigem(itemPrcela, 16)),
                                                                                        CInt(parcelasOrigem(itemPrcela, 50)),
                                                                                        CInt(parcelasOrigem(itemPrcela, 49)))
-                    obsPgto = ""
-                    obsEntrega = ""
+                    ' The notes are declared for each row. When a row's lookup finds nothing, that
+                    ' row's notes stay empty.
+                    Dim obsPgto As String = ""
+                    Dim obsEntrega As String = ""
                     ' When the settings lookup finds rows, only the first row's notes are used.
                     If instParcCotConf.RowCount > 0 Then
                         obsPgto = instParcCotConf.GetColumn(ParcCotConf.ColumnNames.ObsPgto_cfc)
