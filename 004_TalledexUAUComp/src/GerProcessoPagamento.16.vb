@@ -458,7 +458,7 @@ Partial Public Class GerProcessoPagamento
         ' Checks that every process item is fully covered by its sub-item rows. Returns True only
         ' when all items match.
         Dim objItens As New Itens_Proc
-        Dim objItemProcSI As New ItemProcSI
+        Dim objItemProcSI As ItemProcSI
         Dim valorTotalItemProc As Double = 0
         Dim valorTotalItemSI As Double = 0
         Dim qtdeItemProc As Double = 0
