@@ -27,7 +27,7 @@ Partial Public Class GerPersonalizacoes
         Dim MsgErro As String = ""
         Dim RsEndereco As New UAUADODB.Recordset
         Dim TipoContratoVlr As Integer
-        Dim oUnidadePerInfo As New UnidadePerInfo
+        Dim oUnidadePerInfo As UnidadePerInfo
         Try
             OResultadoExecucao.Sucesso = True
             With rsDetalheImovel
