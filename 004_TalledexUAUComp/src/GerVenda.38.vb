@@ -10,6 +10,7 @@ Imports Talledex.UAU.Interfaces.Infra.Webhook
 Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.Utils.Excel
 Imports System.data
+Imports System.Linq
 Imports System.Runtime.InteropServices.Marshal
 Imports System.ServiceModel
 Imports System.Text
@@ -190,12 +191,10 @@ Partial Public Class GerVenda
                 listaMsgErro.AddRange(sbMsgErro.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
             End If
 
-            ' Each comparer puts lines without the word before lines with it, because False
-            ' compares below True. The last call sets the final grouping, so "Sucesso" lines end
+            ' Each key puts lines without the word before lines with it, because False
+            ' compares below True. The first key sets the main grouping, so "Sucesso" lines end
             ' up at the bottom of the report.
-            listaMsgErro.Sort(Function(x, y) x.Contains("Erro").CompareTo(y.Contains("Erro")))
-            listaMsgErro.Sort(Function(x, y) x.Contains("Atenção").CompareTo(y.Contains("Atenção")))
-            listaMsgErro.Sort(Function(x, y) x.Contains("Sucesso").CompareTo(y.Contains("Sucesso")))
+            listaMsgErro = listaMsgErro.OrderBy(Function(x) x.Contains("Sucesso")).ThenBy(Function(x) x.Contains("Atenção")).ThenBy(Function(x) x.Contains("Erro")).ToList()
 
             sbMsgErro.Clear()
 
