@@ -117,6 +117,7 @@ Partial Public Class GerVenda
 
         ' An empty list gives an empty result, and Nothing throws NullReferenceException.
         For Each item As Repositorio.VendaCarteiraReceberRecebida In listaParcelas
+            entity = New Repositorio.ContasReceber
             entity.LoadByPrimaryKey(item.Empresa_vcr, item.NumParcGer_vcr, item.NumParc_vcr, item.NumVend_vcr, item.Obra_vcr, item.Tipo_vcr)
             listaReceber.Add(entity)
         Next
