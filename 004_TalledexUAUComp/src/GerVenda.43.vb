@@ -217,10 +217,10 @@ Partial Public Class GerVenda
             Dim SQL As New System.Text.StringBuilder
             ' For each month table this sums ValCorrecao per adjustment index, then subtracts the
             ' previous month's total from the reference month's. Example: 1,200.00 before and
-            ' 1,350.00 now gives a Diferenca of 150.00. The outer join keeps every index from the
-            ' previous month. An index missing from the reference month shows 0 there and a
+            ' 1,350.00 now gives a Diferenca of 150.00. The full outer join keeps every index from
+            ' both months. An index missing from the reference month shows 0 there and a
             ' difference equal to minus its previous total. An index found only in the reference
-            ' month is left out.
+            ' month shows 0 for the previous month.
             SQL.Append(String.Format(" SELECT COALESCE(MesAnterior.IdxReaj_Prc, MesReferencia.IdxReaj_Prc) AS Indice,  
                             COALESCE(MesAnterior.Valor, 0) As ValorMesAnterior,  
                             COALESCE(MesReferencia.Valor,0) AS ValorMesReferencia,  
@@ -271,7 +271,7 @@ Partial Public Class GerVenda
                             And NumParcGer_crc = ContasReceber.NumParcGer_Prc 
                          ) AS Consulta GROUP BY IdxReaj_Prc 
                        ) AS MesAnterior 
-                       LEFT JOIN 
+                       FULL OUTER JOIN 
                        (SELECT IdxReaj_Prc, SUM(ValCorrecao_crc1) AS Valor 
                          FROM ( 
                          SELECT   Empresa_crc AS Empresa_crc1, Obra_crc AS Obra_crc1, 
