@@ -447,6 +447,8 @@ Partial Public Class GerVenda
             ExcluirContasReceberHist(empresa, obra, numeroVenda, numeroHistorico)
             ExcluirPlanoIndexadorHist(empresa, obra, numeroVenda, numeroHistorico)
             ExcluirVendasSeguroHist(empresa, obra, numeroVenda, numeroHistorico)
+            Dim ivh As New ItensVendaHist
+            ivh.ExecuteSql(ExcluirParcelasCriadasNaRenegociacaoSQL(empresa, obra, numeroVenda, numeroHistorico))
             ExcluirControleComissaoHist(empresa, obra, numeroVenda, numeroHistorico)
             ExcluirVendaHist(empresa, obra, numeroVenda, numeroHistorico)
 
@@ -459,8 +461,8 @@ Partial Public Class GerVenda
 
     ''' <summary>
     ''' This script also deletes from RecebidasHist and RecebePgtoDivHist and removes the parcels
-    ''' created in renegotiation. ExcluirHistoricoDaVenda does not run these steps, so the two paths
-    ''' remove different sets of rows. Keep that in mind when adding a table to either one.
+    ''' created in renegotiation. ExcluirHistoricoDaVenda runs these steps too, so the two paths
+    ''' remove the same set of rows. Keep that in mind when adding a table to either one.
     ''' </summary>
     Public Function ExcluirHistoricoDaVendaSQL(empresa As Short, obra As String, numeroVenda As Integer, numeroHistorico As Integer) As String
 
