@@ -401,7 +401,7 @@ Public Class GerVinculoEmpregaticio
                 acaoAnexo = 1
             End If
 
-            res = ValidaDadosVinculo(info, usuario, tipoPermissao, empresa)
+            res = ValidaDadosVinculo(info, usuario, tipoPermissao, empresa, seReintegracao)
 
             If res.Sucesso Then
 
@@ -415,7 +415,9 @@ Public Class GerVinculoEmpregaticio
                 ' This must happen before Insert/Alter so the link row records its base and
                 ' discount entry numbers.
                 res = GerarVinculoMovimentacao(info, codigoProventoBase, TipoVinculoMovimentacao.Base, usuario, acao, valorBase)
-                res = GerarVinculoMovimentacao(info, codigoDescotado, TipoVinculoMovimentacao.Descontado, usuario, acao, valorDesc)
+                If res.Sucesso Then
+                    res = GerarVinculoMovimentacao(info, codigoDescotado, TipoVinculoMovimentacao.Descontado, usuario, acao, valorDesc)
+                End If
 
                 If res.Sucesso Then
                     If tipoPermissao = EnumPermissaoUAU.Inclusao Then
@@ -711,10 +713,11 @@ Public Class GerVinculoEmpregaticio
                 Using repMovFuncVinculo As New MovFuncVinculo
                     repMovFuncVinculo.Delete(info)
                     Using anx As New GerAnexo
-                        anx.ExcluirAnexos(String.Format("MOVFUNCVINCULO {0}-{1}-{2}",
+                        anx.ExcluirAnexos(String.Format("MOVFUNCVINCULO {0}-{1}-{2}-{3}",
                                                                 info.NumCapRH_MovFVinc.ToString,
                                                                 info.CodPes_MovFVinc.ToString,
-                                                                info.MesMov_MovFVinc.ToShortDateString), 0, True, Nothing)
+                                                                info.MesMov_MovFVinc.ToString("dd/MM/yyyy"),
+                                                                info.TipoCalculo_MovFVinc.ToString), 0, True, Nothing)
                     End Using
                 End Using
 
