@@ -1263,6 +1263,7 @@ Public Class GerVwContabFerias
              & "                 AND RateioRescisao.Obra_RatRes      = tabdatapgto.ObraRat " & vbNewLine _
              & "         ) AS TabRateio " & vbNewLine _
              & "       ON DataRescisao_Res   = TabRateio.DataRescisao_Proc " & vbNewLine _
+             & "     AND PDR.NumCapRH_PdRes = TabRateio.NumCapRH_Proc " & vbNewLine _
              & "     AND NumRes_PdRes       = TabRateio.NumRes_RatRes    " & vbNewLine _
              & "     AND CodProvDesc_PdRes  = TabRateio.CodProvDesc_Proc " & vbNewLine _
              & "     AND PDR.Retencao_PdRes = 1 " & vbNewLine _
