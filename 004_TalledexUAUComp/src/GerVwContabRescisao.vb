@@ -1148,6 +1148,7 @@ WHERE  Rescisao.NumReintegracao_Res > 0
         instrucao &= "                    AND RateioRescisao.Obra_RatRes      = tabdatapgto.ObraRat" & vbCrLf
         instrucao &= ") AS Rateio " & vbCrLf
         instrucao &= "           ON  RES.DataRescisao_Res  = Rateio.DataRescisao_Proc " & vbCrLf
+        instrucao &= "           AND PDR.NumRes_PdRes      = Rateio.NumRes_RatRes " & vbCrLf
         instrucao &= "           AND PDR.NumCapRH_PdRes    = Rateio.NumCapRH_Proc " & vbCrLf
         instrucao &= "           AND PDR.CodProvDesc_PdRes = Rateio.CodProvDesc_Proc " & vbCrLf
         instrucao &= "           WHERE PDR.CredDeb_PdRes NOT IN ('I', 'T') " & vbCrLf
