@@ -13,7 +13,7 @@ Public Class GerenciadorDeArquivos
 
             ' Overwrites any existing file. This StreamWriter constructor writes UTF-8 without a
             ' byte order mark.
-            Dim modelArq As New IO.StreamWriter(caminhoArquivo, False)
+            Using modelArq As New IO.StreamWriter(caminhoArquivo, False)
             Dim qtd As Integer
             qtd = recordSet.Fields.Count
             For i As Integer = 0 To qtd - 1
@@ -44,6 +44,7 @@ Public Class GerenciadorDeArquivos
                 recordSet.MoveNext()
             Loop
             modelArq.Close()
+            End Using
             CriarArquivoUsandoRecordSet = True
         Catch ex As Exception
             Throw
