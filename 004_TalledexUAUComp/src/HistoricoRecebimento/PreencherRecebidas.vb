@@ -30,9 +30,9 @@ Public Class PreencherRecebidas
 
 #Region "PropriedadeGetSet"
     ''' <summary>
-    ''' This holds one SQL batch per history version. The shown code appends to it and never clears
-    ''' it, so a second call to PreencherRecebimentosHistorico on the same instance also runs the
-    ''' batches kept from the first call.
+    ''' This holds one SQL batch per history version. PreencherRecebimentosHistorico clears it before
+    ''' building the batches, so a second call on the same instance runs only the batches built by
+    ''' that call.
     ''' </summary>
     Public Property VendasHistoricos As New List(Of String)
 #End Region
@@ -156,7 +156,7 @@ Public Class PreencherRecebidas
 #End Region
 
     ''' <summary>
-    ''' The current tables are corrected first, then the history table. Recebidas must be corrected
+    ''' The current tables are corrected first, then the history tables. Recebidas must be corrected
     ''' before BuscarHistoricos builds the copy statements.
     ''' </summary>
     Private Sub CorrigirDataCadastroParcelas()
@@ -164,6 +164,7 @@ Public Class PreencherRecebidas
             CorrigirDataCadastroContasReceber()
             CorrigirDataCadastroRecebidas()
             CorrigirDataCadastroContasReceberHist()
+            CorrigirDataCadastroRecebidasHist()
         Catch ex As Exception
             Throw
         End Try
@@ -315,10 +316,9 @@ WHERE  RecebidasHist.Empresa_rec  = {1}
     End Sub
 
     ''' <summary>
-    ''' Because VendaHist is LEFT JOINed, a sale with no history has a NULL DataMnt_vhist. When its
-    ''' date differs from Data_Ven, the NOT(... OR NULL) test is unknown, so the sale is not
-    ''' selected. A sale with several versions is selected if its date differs from Data_Ven and
-    ''' from the maintenance date of at least one version.
+    ''' VendaHist is LEFT JOINed only on versions whose maintenance date equals the instalment date.
+    ''' A sale is selected when an instalment date differs from Data_Ven and from the maintenance
+    ''' date of every version, which includes sales with no history at all.
     ''' </summary>
     Private Sub CorrigirDataCadastroContasReceber()
         Try
@@ -335,8 +335,9 @@ LEFT JOIN VendaHist
    ON  VendaHist.Empresa_vhist = Vendas.Empresa_ven 
    AND VendaHist.Obra_vhist    = Vendas.Obra_Ven    
    AND VendaHist.NumVend_vhist = Vendas.Num_Ven     
-WHERE NOT (     ContasReceber.DataCad_Prc = Vendas.Data_Ven
-             OR ContasReceber.DataCad_Prc = VendaHist.DataMnt_vhist)
+   AND VendaHist.DataMnt_vhist = ContasReceber.DataCad_Prc
+WHERE  ContasReceber.DataCad_Prc <> Vendas.Data_Ven
+   AND VendaHist.Empresa_vhist IS NULL
 ORDER BY ContasReceber.Empresa_prc, ContasReceber.Obra_Prc, ContasReceber.NumVend_prc, Vendas.Data_Ven
 ;")
 
@@ -371,8 +372,8 @@ WHERE  ContasReceber.Empresa_prc =  {1}
     End Sub
 
     ''' <summary>
-    ''' The same NULL rule applies here. A sale with no VendaHist row is never selected when its
-    ''' date differs from Data_vrec. Rows with a NULL DataCad_rec are not selected either.
+    ''' The same join rule applies here. A sale with no VendaHist row is selected when its date
+    ''' differs from Data_vrec. Rows with a NULL DataCad_rec are not selected.
     ''' </summary>
     Private Sub CorrigirDataCadastroRecebidas()
         Try
@@ -389,8 +390,9 @@ LEFT JOIN VendaHist
    ON  VendaHist.Empresa_vhist = VendasRecebidas.Empresa_vrec
    AND VendaHist.Obra_vhist    = VendasRecebidas.Obra_vrec
    AND VendaHist.NumVend_vhist = VendasRecebidas.Num_vrec
-WHERE NOT (    Recebidas.DataCad_rec = VendasRecebidas.Data_vrec
-            OR Recebidas.DataCad_rec = VendaHist.DataMnt_vhist)
+   AND VendaHist.DataMnt_vhist = Recebidas.DataCad_rec
+WHERE  Recebidas.DataCad_rec <> VendasRecebidas.Data_vrec
+   AND VendaHist.Empresa_vhist IS NULL
 ORDER BY Recebidas.Empresa_rec, Recebidas.Obra_rec, Recebidas.NumVend_rec, VendasRecebidas.Data_vrec
 ;")
 
@@ -440,6 +442,7 @@ WHERE  Recebidas.Empresa_rec = {1}
             ' the copies would carry the old registration dates. Both steps run before the first
             ' BeginTransaction below.
             Call Me.CorrigirDataCadastroParcelas()
+            Me.VendasHistoricos.Clear()
             Call Me.BuscarHistoricos()
 
             ' A single VendaHist instance executes every batch in turn.
