@@ -229,9 +229,9 @@ Namespace ImportaDados
                 infoPesFis = New PesFisInfo
 
                 With infoPesFis
-                    ' The text is compared as a number, so only values above zero are copied.
-                    ' Nothing counts as 0, and non-numeric text raises a cast error.
-                    If NumPro_pf > 0 Then .NumPro_pf = NumPro_pf
+                    ' Only numeric text above zero is copied. Empty or non-numeric text is skipped and
+                    ' left to the field checks, which report it.
+                    If IsNumeric(NumPro_pf) AndAlso NumPro_pf > 0 Then .NumPro_pf = NumPro_pf
                     If String.IsNullOrEmpty(Cargo_pf) = False Then .Cargo_pf = Cargo_pf
                     If Dtadm_pf = Nothing = False Then .Dtadm_pf = Dtadm_pf
                     If String.IsNullOrEmpty(Sexo_pf) = False Then .Sexo_pf = Sexo_pf
