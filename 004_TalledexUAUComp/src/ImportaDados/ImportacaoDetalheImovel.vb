@@ -617,6 +617,7 @@ Partial Public Class ImportacaoDetalheImovel
 
         Try
 
+            DicionarioTraducaoPlanilhaParaTabelaBD.Clear()
             DicionarioTraducaoPlanilhaParaTabelaBD.Add(PLAN_GERAL, "UnidadeDetalhe")
             DicionarioTraducaoPlanilhaParaTabelaBD.Add(PLAN_PROPRIETARIO, "UnidadeProprietario")
             DicionarioTraducaoPlanilhaParaTabelaBD.Add(PLAN_DEPOSITARIO, "UnidadeDepositario")
@@ -1197,7 +1198,7 @@ Partial Public Class ImportacaoDetalheImovel
                                                         valorDecimal = CType(arrayDadosLinha(indiceColuna).Replace(".", ","), Decimal)
                                                     End If
 
-                                                    If itemDicionario.NomeColunaExcel = "PercentualRetencao" AndAlso CDbl(arrayDadosLinha(indiceColuna)) > "100.00" Then
+                                                    If itemDicionario.NomeColunaExcel = "PercentualRetencao" AndAlso valorDecimal > 100D Then
                                                         _inconsistencias.Add("Planilha: [" & nomePlanilha & "] - linha: " & NumCorrigidoLinha.ToString() & " -> " & "O campo [" & itemDicionario.NomeColunaExcel & "] contém o valor [" & arrayDadosLinha(indiceColuna) & "] maior que 100%. Verifique.")
                                                     End If
 
@@ -1285,13 +1286,13 @@ Partial Public Class ImportacaoDetalheImovel
 
         PosicaoExpNumero = InStr(NumeroExp, "E-")
 
-        Dim ValorDecimal As Decimal = NumeroExp.Substring(0, PosicaoExpNumero - 1).Replace(".", ",")
+        Dim ValorDecimal As Decimal = If(PosicaoExpNumero > 0, NumeroExp.Substring(0, PosicaoExpNumero - 1).Replace(".", ","), "0")
 
         If PosicaoExpNumero > 0 Then
             ExpNumero = NumeroExp.Substring(PosicaoExpNumero + "E-".Length - 1)
             NumeroDecimal = "0," & StrDup(ExpNumero - 1, "0") & ValorDecimal.ToString.Replace(",", "").Replace(".", "")
         Else
-            NumeroDecimal = CDec(NumeroExp)
+            NumeroDecimal = CDec(NumeroExp.Replace(".", ","))
         End If
 
         Return CDec(NumeroDecimal)
