@@ -504,7 +504,7 @@ Namespace Integracao.Cobrancas
 
                 ' The single notification result is stored in _resultados and replaces the
                 ' previous results.
-                _resultados = resultado
+                _resultados = New List(Of IResultadoBoletoDigital) From {resultado}
 
                 Return _resultados
 
