@@ -117,17 +117,22 @@ Namespace Integracao
 				' This must equal the byte count written below.
 				wrWebRequest.ContentLength = postData.Length
 
-				wrWebRequest.GetRequestStream().Write(postData, 0, postData.Length)
+				Using requestStream As Stream = wrWebRequest.GetRequestStream()
+					requestStream.Write(postData, 0, postData.Length)
+				End Using
 				' GetResponse throws WebException for error statuses, so the check below mainly
 				' rejects other success codes, such as 202.
-				Dim responseStream As HttpWebResponse = wrWebRequest.GetResponse()
+				Using responseStream As HttpWebResponse = wrWebRequest.GetResponse()
 
-				'Erro http
-				If (IsNothing(responseStream) _
-					Or (responseStream.StatusCode <> HttpStatusCode.OK _
-					And responseStream.StatusCode <> HttpStatusCode.Created)) Then _
-					Throw New Exception("Erro ao registrar boleto.")
-				Return New StreamReader(responseStream.GetResponseStream()).ReadToEnd()
+					'Erro http
+					If (IsNothing(responseStream) _
+						Or (responseStream.StatusCode <> HttpStatusCode.OK _
+						And responseStream.StatusCode <> HttpStatusCode.Created)) Then _
+						Throw New Exception("Erro ao registrar boleto.")
+					Using reader As New StreamReader(responseStream.GetResponseStream())
+						Return reader.ReadToEnd()
+					End Using
+				End Using
 
 			Catch ex As Exception
 				' Only the message survives; the caller never sees the inner exception or its
