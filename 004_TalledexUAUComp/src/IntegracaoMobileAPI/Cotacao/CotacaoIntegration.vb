@@ -143,7 +143,7 @@ Namespace IntegracaoMobileAPI.Cotacao
                                                          Function(x) x.Data_Sml >= periodoinicial AndAlso x.Data_Sml <= periodoFinal).ToList()
             End If
 
-            If numeroCotacao <> 0 Then
+            If numeroCotacao <> 0 AndAlso numeroCotacao <> -1 Then
                 listaRetorno = listaRetorno.Where(Function(x) x.NumCot_sml = numeroCotacao).ToList
             End If
 
