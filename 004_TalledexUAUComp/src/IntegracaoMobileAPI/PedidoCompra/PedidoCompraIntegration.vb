@@ -1522,6 +1522,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra
 
                 ' Segundo a regra, tem que validar se tem saldo no PL, antes mesmo da gravacao
                 For Each item In insumos
+                    fatorConversao = 1
                     ' Planned balance is checked only for Tipo 1 entries, using the quantity times
                     ' the conversion factor for the linked input. For example, 10 units with a
                     ' factor of 1000 are checked as 10000.
@@ -1546,7 +1547,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra
                     qtdeTotalPedido += item.Quantidade * fatorConversao
 
                     ' The link stores item.Quantidade as received, while the order item rows below
-                    ' receive the quantity multiplied by the factor.
+                    ' receive the running total of the quantities multiplied by their factors.
                     resultado = GravarItemPedSI(empresa, obra, item.Insumo, pedido, item.Contrato, item.Produto, item.NumeroItemContrato,
                                                 item.Servico, item.Item, item.MesReferencia, item.CodigoInsumoVinculado,
                                                 itemPedido, tipoPedido, item.Quantidade)
@@ -1563,7 +1564,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra
                         itemServ.LoadByPrimaryKey(empresa, pedido, obra, item.Servico)
                         If itemServ.RowCount <> 0 Then
                             Dim serv As Repositorio.ItensCotServ_tempInfo = itemServ.GetInfoData()
-                            serv.QtdeCot_ServTemp = item.Quantidade * fatorConversao
+                            serv.QtdeCot_ServTemp = qtdeTotalPedido
                             serv.QuemAlt_ServTemp = usuarioLogado
                             serv.DataAlt_ServTemp = Date.Now
                             itemServ.Alter(serv)
@@ -1573,7 +1574,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra
                         itemCot.LoadByPrimaryKey(empresa, item.Insumo, itemPedido, pedido, obra)
                         If itemCot.RowCount <> 0 Then
                             Dim iteminfo As Repositorio.ItensCot_tempInfo = itemCot.GetInfoData()
-                            iteminfo.Qtde_temp = item.Quantidade * fatorConversao
+                            iteminfo.Qtde_temp = qtdeTotalPedido
                             iteminfo.QuemAlt_temp = usuarioLogado
                             iteminfo.DataAlt_temp = Date.Now
                             itemCot.Alter(iteminfo)
@@ -1758,7 +1759,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra
 
                 ' Busca primeiro o preco minimo do insumo na CInsOrca
                 insumos.loadDefaultView(sql)
-                If insumos.RowCount > 0 Then
+                If insumos.RowCount = 0 OrElse IsDBNull(insumos.GetColumn("Minpreco_cio")) Then
                     ' Busca preco do insumo na CompIns
                     sql = $"
                                 SELECT preco_cins
