@@ -62,11 +62,11 @@ Namespace IntegracaoMobileAPI.PedidoCompra.Queries
                 sql = sql & String.Format(" AND CodUn_UnIns = '{0}' ", EscaparAspas(Unidade))
             End If
 
-            If (Manutencao <> 0) Then
+            If (Val(Manutencao) <> 0) Then
                 sql = sql & String.Format(" AND Num_mnt = '{0}'", EscaparAspas(Manutencao))
             End If
 
-            If (Patrimonio <> 0) Then
+            If (Val(Patrimonio) <> 0) Then
                 sql = sql & String.Format(" AND NumPat_mnt = '{0}'", EscaparAspas(Patrimonio))
             End If
 
@@ -150,7 +150,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra.Queries
             End If
 
             If (Unidade <> "") Then
-                sql = sql & String.Format(" AND CodUn_UnIns = '{0}' ", EscaparAspas(Unidade))
+                sql = sql & String.Format(" AND Insumos.UNID_INS = '{0}' ", EscaparAspas(Unidade))
             End If
 
             If (SearchText <> "") Then
