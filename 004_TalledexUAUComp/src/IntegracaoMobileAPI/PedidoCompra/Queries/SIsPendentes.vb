@@ -45,7 +45,10 @@ Public Class SIsPendentes
                         TabSI.TotalPage,
                         TabSI.RowN
                     FROM   (
-                            SELECT * FROM (
+                            SELECT *,
+                                    ROW_NUMBER() OVER(ORDER BY Descr_ins, Ins_si	 ASC) AS RowN,
+                                    COUNT(*) OVER()         AS TotalPage
+                            FROM (
                                 SELECT Ins_si,
                                         SiPend.Item_si,
                                         SiPend.Prod_si,
@@ -75,9 +78,7 @@ Public Class SIsPendentes
                                         [PlanTotal].Id_plt,
                                         [PlanTotal].Descr_plt,
                                         [PlanProd].descricao_ppl,
-                                        CategoriasDeInsumo.Desc_cger,
-                                        ROW_NUMBER() OVER(ORDER BY Descr_ins, Ins_si	 ASC) AS RowN,
-                                        COUNT(*) OVER()         AS TotalPage
+                                        CategoriasDeInsumo.Desc_cger
                                 FROM   SiPend
                                         INNER JOIN [InsumoMes]  AS [InsumoMes]
                                             ON  [SiPend].[Empresa_si] = [InsumoMes].[Empresa_insm]
