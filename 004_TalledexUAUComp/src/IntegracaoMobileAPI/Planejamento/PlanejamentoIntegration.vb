@@ -74,15 +74,14 @@ Namespace IntegracaoMobileAPI.Planejamento
                 Dim dataFimObra As Date = CDate(obrBus.GetColumn("TerminoObra"))
 
                 'Workaround para garantir que Retorne todos os meses entre o Inicio e Término da Obra
-                Dim dataCurrent As Date = dataInicioObra
+                Dim dataCurrent As Date = New Date(dataInicioObra.Year, dataInicioObra.Month, 1)
                 Dim volBus As New Repositorio.Volta
                 volBus.LoadFromSqlRepository(String.Format("SELECT * FROM Volta WHERE Empresa_vo = {0} AND Obra_vo = '{1}'", empresa, Replace(obra, "'", "''")))
                 voltas = volBus.GetToList(Of Repositorio.VoltaInfo).Select(Function(x) x.Mes_vo).ToList()
-                ' Steps start from the start date itself, so every listed date keeps its day and
-                ' time, and a Volta month is skipped only on an exact match. AddMonths clamps
-                ' short months, so a start on 31 Jan yields 28 Feb and then 28 Mar.
+                ' Steps start from the first day of the start month, so every listed date is a
+                ' month start, and a Volta month is skipped when its year and month match.
                 While dataCurrent <= dataFimObra
-                    If voltas.Exists(Function(x) x = dataCurrent) Then
+                    If voltas.Exists(Function(x) x.Year = dataCurrent.Year AndAlso x.Month = dataCurrent.Month) Then
                         dataCurrent = dataCurrent.AddMonths(1)
                     Else
                         listRetorno.Add(dataCurrent)
