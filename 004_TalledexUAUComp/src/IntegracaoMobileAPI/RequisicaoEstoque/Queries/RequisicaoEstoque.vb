@@ -117,9 +117,8 @@ Namespace IntegracaoMobileAPI.RequisicaoEstoque.Queries
                 filtros.Add(" AprovadaReqEst_rest IS NULL ")
             End If
 
-            ' The WHERE keyword is always emitted, so callers must leave at least one filter
-            ' active for the statement to parse.
-            Dim filtro As String = "WHERE " & String.Join(" AND ", filtros.ToArray)
+            ' The WHERE keyword is emitted only when at least one filter is active.
+            Dim filtro As String = If(filtros.Count > 0, "WHERE " & String.Join(" AND ", filtros.ToArray), "")
 
             ' The LEFT JOIN to the items exists only so the material and text filters can look
             ' inside items, and it repeats each requisition once per item. The GROUP BY collapses
