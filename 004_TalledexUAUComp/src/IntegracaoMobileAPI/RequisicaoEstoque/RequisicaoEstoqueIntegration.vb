@@ -319,6 +319,7 @@ Namespace IntegracaoMobileAPI.RequisicaoEstoque
         ''' updates come from itens, not from requisicao.
         ''' </summary>
         Public Function ConfirmarRequisicaoEstoqueEntregue(requisicao As RequisicaoEstoqueDTO, itens As List(Of SaidaItemEstoqueDTO), anexos As List(Of GerAnexo.EstruturaAnexoBase64), usuario As String) As ResultadoExecucao
+            Dim tranMgr = TransactionMgr.ThreadTransactionMgr
             Try
                 Dim controladorReq As New GerRequisicaoEstoque
                 Dim objResultado As ResultadoExecucao
@@ -347,10 +348,12 @@ Namespace IntegracaoMobileAPI.RequisicaoEstoque
                     infoMobReqEstoq.Anexos_rest = 4
                 End If
 
+                tranMgr.BeginTransaction()
                 infoMobReqEstoq.StatusReqEst_rest = 2
                 objResultado = controladorReq.GravarRequisicaoEstoque(infoMobReqEstoq, usuario, True)
 
                 If objResultado.Sucesso = False Then
+                    tranMgr.RollbackTransaction()
                     Return objResultado
                 End If
 
@@ -366,8 +369,10 @@ Namespace IntegracaoMobileAPI.RequisicaoEstoque
                     controladorAnexo.GravarCaminhoArqVinculado(strIdentificadorPasta, $"\{anexo.NomeArquivo}.{anexo.Extension}", usuario, requisicao.CodigoEmpresa, "", 1, False, "", False, Nothing)
                 Next
 
+                tranMgr.CommitTransaction()
                 Return objResultado
             Catch ex As Exception
+                tranMgr.RollbackTransaction()
                 Throw ex
             End Try
         End Function
