@@ -182,7 +182,11 @@ Namespace IntegracaoMobileAPI.Usuarios
                         "
 
             ' The login is matched exactly, and only the first row is returned.
-            Return New ItensCotServ_temp().ToList(Of Commons.DTOs.DadosUsuarioDTO)(sql)(0)
+            Dim lista As List(Of Commons.DTOs.DadosUsuarioDTO) = New ItensCotServ_temp().ToList(Of Commons.DTOs.DadosUsuarioDTO)(sql)
+            If lista.Count = 0 Then
+                Return Nothing
+            End If
+            Return lista(0)
 
         End Function
 #End Region
@@ -242,6 +246,9 @@ Namespace IntegracaoMobileAPI.Usuarios
             Dim rs As UAUADODB.Recordset = New UAUADODB.Recordset
             rs = repItens.ExecuteSql(sql)
 
+            If rs.EOF Then
+                Return usuario.ToLower() = "root"
+            End If
             rs.MoveFirst()
             If usuario.ToLower() = "root" Or rs.Fields("UsarSeguranca_Usr").Value = "1" Then
                 Return True
