@@ -71,7 +71,9 @@ Public Class ValidatorIntegration
                 ' reference.
                 dto = New AuthDepartamento()
                 dto.CodDepartamento = rsDepto.Fields("CodDepartamento").Value
-                dto.DescDepartamento = rsDepto.Fields("DescDepartamento").Value
+                If Not IsDBNull(rsDepto.Fields("DescDepartamento").Value) Then
+                    dto.DescDepartamento = rsDepto.Fields("DescDepartamento").Value
+                End If
                 ' Position columns can be null because of the LEFT join. They are only set when
                 ' present.
                 If Not IsDBNull(rsDepto.Fields("CodCargo").Value) Then
