@@ -23,7 +23,9 @@ Public Class ListObjectVb6
     End Function
 
     Public Function RetornaValorPorIndex(index As Integer) As Object
-        Return Valores(RetornaChavePorIndex(index))
+        Dim chave As Object = RetornaChavePorIndex(index)
+        If chave Is Nothing Then Return Nothing
+        Return Valores(chave)
     End Function
     Public Function RetornaChavePorIndex(index As Integer) As Object
         ' An index past the last entry returns Nothing rather than throwing.
@@ -36,11 +38,15 @@ Public Class ListObjectVb6
     End Function
 
     ''' <summary>
-    ''' The key is the current count. For example, add two values (keys 0 and 1), remove key 0, and
-    ''' the next AddValor uses key 1, which already exists, so Add throws.
+    ''' The key starts at the current count. For example, add two values (keys 0 and 1), remove key 0, and
+    ''' the next AddValor skips key 1, which already exists, and uses key 2.
     ''' </summary>
     Public Sub AddValor(value As Object)
-        Valores.Add(Valores.Count, value)
+        Dim chave As Integer = Valores.Count
+        While Valores.ContainsKey(chave)
+            chave += 1
+        End While
+        Valores.Add(chave, value)
     End Sub
 
     Public Sub AddValorComChave(ByVal chave As Object, ByVal valor As Object)
