@@ -4,11 +4,12 @@ Public Class LogAcaoUAU
     Private SequenciaValue As Integer
     Private EncoderValue As System.Text.Encoding
     Private NomePersonalizado As Boolean
+    Private PathBaseValue As String
 
     Private Function MontaNomeArquivoLog() As String
         Dim FullPath As String
         If NomePersonalizado Then
-            Dim fi = My.Computer.FileSystem.GetFileInfo(PathValue)
+            Dim fi = My.Computer.FileSystem.GetFileInfo(PathBaseValue)
             ' For "C:\logs\app.log" at sequence 2 this gives "C:\logs\app.log-2.log", because Name
             ' keeps the extension. The given file itself serves as sequence 1.
             FullPath = My.Computer.FileSystem.CombinePath(fi.DirectoryName, fi.Name) + "-" + SequenciaValue.ToString() +
@@ -45,6 +46,7 @@ Public Class LogAcaoUAU
             ' is used.
             If Not String.IsNullOrEmpty(PathArquivo) AndAlso My.Computer.FileSystem.FileExists(PathArquivo) Then
                 PathValue = PathArquivo
+                PathBaseValue = PathArquivo
                 NomePersonalizado = True
             Else
                 PathValue = MontaNomeArquivoLog()
