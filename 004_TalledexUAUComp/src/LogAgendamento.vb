@@ -50,7 +50,7 @@ Friend Class LogAgendamento
             If IsNothing(Eventos) Then
                 Eventos = New StringBuilder
             End If
-            Eventos.Append(Now.ToString("dd/MM/yyyy hh:mm:ss") & " - " & strItem & vbCrLf)
+            Eventos.Append(Now.ToString("dd/MM/yyyy HH:mm:ss") & " - " & strItem & vbCrLf)
         Catch ex As Exception
             Try
                 AdicionarLogEventosWindows("(LogAgendamento-AdicionarItem): " & ex.Message)
@@ -108,9 +108,9 @@ Friend Class LogAgendamento
 
             ' Opened in append mode, so each run adds its block to the same file. The file is
             ' written before the database insert, so a file failure also skips the insert.
-            Dim sw As New StreamWriter(UAUBasePath, True)
-            sw.WriteLine(Eventos.ToString)
-            sw.Close()
+            Using sw As New StreamWriter(UAUBasePath, True)
+                sw.WriteLine(Eventos.ToString)
+            End Using
 
             Dim interLog As New RepositorioInfoUAULog
             interLog.inserirLog(agenLog)
