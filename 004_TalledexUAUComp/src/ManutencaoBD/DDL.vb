@@ -98,8 +98,16 @@ Namespace ManutencaoBD
 
         Public Sub RecriarRelacionamentos()
             Try
+                Dim uau As New SqlClientEntity
                 For Each item In Me.listaRelacionamentos
-                    ManutencaoRelacionamento(item.tabela, item.nomeRelacionamento, String.Join(",", item.campos), item.tabelaReferencia, String.Join(",", item.camposReferencia), TipoManutencao.Criacao)
+                    If String.IsNullOrEmpty(item.tabelaReferencia) AndAlso GetPrimaryKeyDeTabela(item.tabela).Count = 0 Then
+                        uau.ExecuteSql("ALTER TABLE " & item.tabela & " ADD CONSTRAINT " & item.nomeRelacionamento & " PRIMARY KEY (" & String.Join(",", item.campos) & ")", Nothing, CommandTypeEnum.AdCmdText, 0)
+                    End If
+                Next
+                For Each item In Me.listaRelacionamentos
+                    If Not String.IsNullOrEmpty(item.tabelaReferencia) Then
+                        ManutencaoRelacionamento(item.tabela, item.nomeRelacionamento, String.Join(",", item.campos), item.tabelaReferencia, String.Join(",", item.camposReferencia), TipoManutencao.Criacao)
+                    End If
                 Next
                 Me.listaRelacionamentos.Clear()
             Catch ex As Exception
@@ -195,6 +203,9 @@ Namespace ManutencaoBD
                         If relacionamento Is Nothing Then relacionamento = New Relacionamento
                         relacionamento.nomeRelacionamento = item
                         relacionamento.tabela = nomeTabela
+                        For Each colunaPk In GetColunasPrimaryKey(nomeTabela, item)
+                            relacionamento.campos.Add(colunaPk)
+                        Next
                     End If
                     If recriarRelacionamento Then
                         If relacionamento IsNot Nothing Then
@@ -407,6 +418,20 @@ Namespace ManutencaoBD
             Catch ex As Exception
                 Throw
             End Try
+        End Function
+
+        Private Function GetColunasPrimaryKey(nomeTabela As String, nomeConstraint As String) As List(Of String)
+            Dim uau As New SqlClientEntity
+            Dim colunas As New List(Of String)
+            Dim parametros As New ListDictionary
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Tabela", Data.SqlDbType.VarChar, 128), nomeTabela)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@NomeConstraint", Data.SqlDbType.VarChar, 128), nomeConstraint)
+            Dim dt As Recordset = uau.ExecuteSql("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.KEY_COLUMN_USAGE WHERE TABLE_NAME = @Tabela AND CONSTRAINT_NAME = @NomeConstraint ORDER BY ORDINAL_POSITION", parametros, CommandTypeEnum.AdCmdText, 0)
+            While Not dt.EOF
+                colunas.Add(CType(dt.Fields.Item("COLUMN_NAME").Value, String))
+                dt.MoveNext()
+            End While
+            Return colunas
         End Function
 
         Private Function GetRelacionamentos(nomeConstraint As String) As Relacionamento
