@@ -92,12 +92,16 @@ Public Class MensagemUtil
             Dim Mensagem As String
 
             ' Splitting on vbCr leaves each CrLf's vbLf at the start of the next piece. That vbLf
-            ' counts toward the limit and the first column width.
+            ' is moved to the output before the line is cut and split into columns.
             FuncaoDecomposta = Split(strMensagem, vbCr) 'CONTEM AS NOOVAS LINHAS
             DadosEspacos = Split(strEspacoEntreColunas, ";") 'CONTEM OS ESPAÇOS ENTRE COLUNAS
             Mensagem = "" 'VARIAVEL DE RETORNO
 
             For m = 0 To UBound(FuncaoDecomposta)
+                If FuncaoDecomposta(m).StartsWith(vbLf) Then
+                    Mensagem = Mensagem & vbLf
+                    FuncaoDecomposta(m) = Mid(FuncaoDecomposta(m), 2)
+                End If
                 FuncaoDecomposta(m) = Mid(FuncaoDecomposta(m), 1, intLimiteDeCharPorLinha)
                 'armazena dados das colunas de informações    
                 If InStr(1, FuncaoDecomposta(m), "|") > 0 Then
