@@ -425,8 +425,8 @@ Public Class ProcessoPagamento
                 dadosBancarios.Conta_dbp = String.Empty
                 Return dadosBancarios
             End If
-            If dadosBancarios.Agencia_dbp.Length > 0 Then dadosBancarios.Agencia_dbp = dadosBancarios.Agencia_dbp.Trim.ToUpper
-            If dadosBancarios.Conta_dbp.Length > 0 Then dadosBancarios.Conta_dbp = dadosBancarios.Conta_dbp.Trim.ToUpper
+            dadosBancarios.Agencia_dbp = If(dadosBancarios.Agencia_dbp, String.Empty).Trim.ToUpper
+            dadosBancarios.Conta_dbp = If(dadosBancarios.Conta_dbp, String.Empty).Trim.ToUpper
             Return dadosBancarios
         Catch ex As Exception
             Return New Talledex.UAU.Repositorio.DadosBancarioParcProcInfo
