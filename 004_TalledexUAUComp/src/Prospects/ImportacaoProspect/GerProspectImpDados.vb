@@ -296,11 +296,11 @@ Namespace Prospects.ImportacaoProspect
 
                                 Dim temp = ListaTmpProspects.Item(CType(MeuDependenteTemp.NumPptDep_Pdep, Integer))
 
-                                ' Exit For leaves the dependents loop of the current prospect.
+                                ' Continue For moves on to the next dependent of the current prospect.
                                 ' When either side has Tipo_ppt = 1, this dependent is not saved,
-                                ' and neither are the ones listed after it for the same prospect.
+                                ' but the ones listed after it for the same prospect still are.
                                 If (GerProspect.ConsultarProspectPorChave(NumProsTemporario).Tipo_ppt = 1) Or (GerProspect.ConsultarProspectPorChave(CType(temp, Integer)).Tipo_ppt = 1) Then
-                                    Exit For
+                                    Continue For
                                 End If
 
                                 MeuProspectDep = New ProspectDependenteInfo
