@@ -1031,7 +1031,7 @@ Public Class RetornoLote
 
     Public Sub New(ByVal Sucesso As Boolean)
         MyBase.New()
-        Sucesso = True
+        Me.Sucesso = Sucesso
     End Sub
     <XmlElementAttribute(Order:=0)>
     Public Property Sucesso As Boolean
