@@ -84,7 +84,7 @@ Namespace ProxyComponentes
         End Function
 
         Public Function AlterarStatusVendaNormal(empresa As Short, obra As String, numVen As Integer, statusUnid As Integer, Optional executar As Boolean = False) As String Implements IContratosVendaCompProxy.AlterarStatusVendaNormal
-            Return gerenciadoraVenda.AlterarStatusVendaNormal(empresa, obra, numVen, statusUnid, False)
+            Return gerenciadoraVenda.AlterarStatusVendaNormal(empresa, obra, numVen, statusUnid, executar)
         End Function
 
 #End Region
@@ -120,7 +120,7 @@ Namespace ProxyComponentes
         Public Function AlterarEtapaAtivaDaRecuperacao(empresa As Short, obra As String, venda As Integer, numParc As Integer, tipoParc As String,
                                                        numParcGer As Integer, usuario As String, data As String, strSQL As String, executar As Boolean) As Boolean _
                                                             Implements IContratosVendaCompProxy.AlterarEtapaAtivaDaRecuperacao
-            Return gerenciadoraInadimplencia.RetornarSqlInativarEtapaAtivaDaRecuperacao(empresa, obra, venda, numParc, tipoParc, numParcGer, usuario, data, strSQL, False)
+            Return gerenciadoraInadimplencia.RetornarSqlInativarEtapaAtivaDaRecuperacao(empresa, obra, venda, numParc, tipoParc, numParcGer, usuario, data, strSQL, executar)
         End Function
 
 #End Region
