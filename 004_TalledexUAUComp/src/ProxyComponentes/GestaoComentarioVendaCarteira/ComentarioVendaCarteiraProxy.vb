@@ -25,6 +25,7 @@ Namespace ProxyComponentes.GestaoComentarioVendaCarteira
 
         Public Function ExcluindoComentario(chave As String) As Boolean Implements IComentarioVendaCarteiraRecebimento.ExcluindoComentario
             gerenciadora.ExcluindoComentario(chave)
+            Return True
         End Function
 
         ''' <summary>
@@ -33,6 +34,7 @@ Namespace ProxyComponentes.GestaoComentarioVendaCarteira
         ''' </summary>
         Private Function InserirComentarioVendaCarteiraRecebimento(chave As String, constante As String, empresa As Integer) As Boolean Implements IComentarioVendaCarteiraRecebimento.InserirComentarioVendaCarteiraRecebimento
             gerenciadora.InserirComentario(GerAnexo.TipoComentario.Publica, chave, constante, Date.Now(), Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, empresa, Nothing, GerAnexo.TipoSelecaoComentario.Usuario, Nothing)
+            Return True
         End Function
     End Class
 End Namespace
