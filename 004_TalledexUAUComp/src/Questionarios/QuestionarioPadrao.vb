@@ -65,9 +65,11 @@ Public Class QuestionarioPadrao
 
             If Perguntas_Quest IsNot Nothing Then
                 For Each item In Perguntas_Quest
-                    ' A question whose Respostas_PergForm is Nothing makes AddRange throw
-                    ' ArgumentNullException.
-                    listaR.AddRange(item.Respostas_PergForm)
+                    ' A question whose Respostas_PergForm is Nothing adds no answers and
+                    ' counts as zero.
+                    If item.Respostas_PergForm IsNot Nothing Then
+                        listaR.AddRange(item.Respostas_PergForm)
+                    End If
                 Next
 
                 If listaR.Count > 0 Then
@@ -98,7 +100,7 @@ Public Class QuestionarioPadrao
             ' Unlike SomarPesoPerguntaPorFormulario, there is no Nothing check, so a questionnaire
             ' without a question list throws NullReferenceException here.
             For Each item In Perguntas_Quest
-                listaR.AddRange(item.Respostas_PergForm)
+                If item.Respostas_PergForm IsNot Nothing Then listaR.AddRange(item.Respostas_PergForm)
             Next
 
             If listaR.Count > 0 Then
