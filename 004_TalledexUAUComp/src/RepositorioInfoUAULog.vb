@@ -9,6 +9,8 @@ Imports System.Xml.Serialization
 Public Class RepositorioInfoUAULog
     Inherits ArquivoLogInfoUAU
 
+    Private Shared ReadOnly bloqueioLog As New Object
+
 #Region "Métodos Log"
 
     Public Function consultarLogs(
@@ -18,6 +20,7 @@ Public Class RepositorioInfoUAULog
 
         ' When both arguments are given, arquivo wins. When neither is given, the path last set is
         ' reused. The chosen path stays set for later calls, including inserirLog.
+        SyncLock bloqueioLog
         If Not arquivo Is Nothing Then
             arquivoInfoUAU_XML_Log = caminhoDiretorioArquivoInfoUAU_XML_Log & arquivo
 
@@ -28,9 +31,9 @@ Public Class RepositorioInfoUAULog
         Try
 
             Dim retorno As List(Of AgendamentoInfoUAULog)
-            ' SyncLock locks the string object currently held in the path. Callers are serialized
-            ' only when they hold that same instance.
-            SyncLock arquivoInfoUAU_XML_Log
+            ' SyncLock takes the shared lock object, so every caller of this class is serialized
+            ' on the shared path and open file.
+            SyncLock bloqueioLog
                 ArquivoLogInfoUAU.arquivo = abreOuCriaArquivo(caminhoDiretorioArquivoInfoUAU_XML_Log, arquivoInfoUAU_XML_Log, False)
                 Try
                     retorno = buscarDadosLog().logs
@@ -52,13 +55,14 @@ Public Class RepositorioInfoUAULog
         Catch ex As Exception
             Throw
         End Try
+        End SyncLock
 
     End Function
 
     Public Sub inserirLog(ByVal log As AgendamentoInfoUAULog)
         Dim node As New NodeXmlInfoUauLog
         Try
-            SyncLock arquivoInfoUAU_XML_Log
+            SyncLock bloqueioLog
                 arquivo = abreOuCriaArquivo(caminhoDiretorioArquivoInfoUAU_XML_Log, arquivoInfoUAU_XML_Log, False)
 
                 Try
