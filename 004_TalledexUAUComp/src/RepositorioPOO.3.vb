@@ -17,8 +17,11 @@ Partial Public Class RepositorioPOO
 		query.AddAndCondition()
 		query.Conta_plc.Equal( Conta_plc )
 		idrGeneric = Me.PesquisarDataReader(query)
-		ids = Me.ToDataSet(idrGeneric)
-		idrGeneric.Close()
+		Try
+			ids = Me.ToDataSet(idrGeneric)
+		Finally
+			idrGeneric.Close()
+		End Try
 
 		Return ids
 	End Function
