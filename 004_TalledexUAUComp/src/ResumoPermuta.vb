@@ -257,8 +257,10 @@ Public Class ResumoPermuta
             If setViab.IsColumnNull("CategPermuta_Set") = False Then
                 listaPeriodos = mCenarioViab.RetornaListaPeriodos(mCenarioViab.ConsultarPeriodoSetPorCategoria(setViab.CategPermuta_Set), False)
                 ' Enumerable.Min throws on an empty list, so a permuta category with no periods
-                ' raises an exception here. Only the financial permuta category is read.
-                repMin = listaPeriodos.Min(Function(o) o.Mes_Per)
+                ' keeps the default date. Only the financial permuta category is read.
+                If listaPeriodos.Count > 0 Then
+                    repMin = listaPeriodos.Min(Function(o) o.Mes_Per)
+                End If
             End If
             Return repMin
         Catch ex As Exception
