@@ -47,6 +47,7 @@ Public Class SemafaroBD
     ''' the same lock.
     ''' </summary>
     Private IdentificadorSemafaro As String
+    Private CompIDSemafaro As String = ""
 
     Public Property Status() As StatusSemafaro
         Get
@@ -63,7 +64,7 @@ Public Class SemafaroBD
     ''' </summary>
     Public Function TentarAbrirSemafaro() As Boolean
         Try
-            If VerificaSeJaEhProprietarioDoSemafaro = True Then
+            If VerificaSeJaEhProprietarioDoSemafaro(CompIDSemafaro) = True Then
                 If TemTransacao Then
                     ConexaoSemafaro.RollbackTrans()
                 End If
@@ -154,6 +155,7 @@ Public Class SemafaroBD
 
             If fimAtendInserido Then
                 TentarFecharSemafaro = True
+                CompIDSemafaro = strCompID
                 Status = StatusSemafaro.Fechado
             End If
 
