@@ -15,11 +15,13 @@ Public NotInheritable Class SingletonUtil
     Public Shared Property ParamsFolha() As ParametroFolha
 
             Get
-                If _paramsFolha Is Nothing Then
-                    _paramsFolha = New ParametroFolha()
-                    _paramsFolha.LoadAll()
+                Dim params As ParametroFolha = _paramsFolha
+                If params Is Nothing Then
+                    params = New ParametroFolha()
+                    params.LoadAll()
+                    _paramsFolha = params
                 End If
-                Return _paramsFolha
+                Return params
             End Get
             Private Set(value As ParametroFolha)
                 _paramsFolha = value
