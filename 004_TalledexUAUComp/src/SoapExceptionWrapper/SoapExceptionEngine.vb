@@ -16,6 +16,7 @@ Public Class SoapExceptionEngine
 
     Public Shared Function GetSoapException(ByVal message As String, ByVal description As String, ByVal innerException As Exception, ByVal actor As String, ByVal source As String, ByVal ExceptionType As EnumExceptionType) As SoapException
         Dim doc As New XmlDocument()
+        Dim originalInnerException As Exception = innerException
         ' The outer detail holds the caller's message, description and source. Each inner
         ' exception adds a child detail with its own Message, StackTrace and Source.
         Dim detailNode As XmlNode = GetDetailNode(doc, message, description, source, ExceptionType)
@@ -27,14 +28,14 @@ Public Class SoapExceptionEngine
             Dim parentNode As XmlNode = innerNode
             innerException = innerException.InnerException
             Do While innerException IsNot Nothing
-                innerNode = GetDetailNode(doc, innerException.Message, innerException.StackTrace.Trim(), innerException.Source, ExceptionType)
+                innerNode = GetDetailNode(doc, innerException.Message, If(innerException.StackTrace, String.Empty).Trim(), innerException.Source, ExceptionType)
                 parentNode.AppendChild(innerNode)
                 parentNode = innerNode
                 innerException = innerException.InnerException
             Loop
         End If
         ' The fault code is always ServerFaultCode, whatever ExceptionType says.
-        Return New SoapException(message, SoapException.ServerFaultCode, actor, detailNode, innerException)
+        Return New SoapException(message, SoapException.ServerFaultCode, actor, detailNode, originalInnerException)
     End Function
 
     Private Shared Function GetDetailNode(ByVal doc As XmlDocument, ByVal message As String, ByVal description As String, ByVal source As String, ByVal ExcepType As EnumExceptionType) As XmlNode
