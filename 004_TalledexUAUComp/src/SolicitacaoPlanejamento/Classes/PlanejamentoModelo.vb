@@ -47,12 +47,12 @@ Namespace SolicitacaoPlanejamento.Classes
         Public Overloads Function Equals(obj As PlanejamentoModelo) As Boolean Implements IEquatable(Of PlanejamentoModelo).Equals
             If obj Is Nothing Then Return False
             Return EmpresaPl.Equals(obj.EmpresaPl) _
-                AndAlso ObraPl.Equals(obj.ObraPl) _
+                AndAlso String.Equals(ObraPl, obj.ObraPl) _
                 AndAlso ProdutoPl.Equals(obj.ProdutoPl) _
                 AndAlso ContratoPl.Equals(obj.ContratoPl) _
-                AndAlso ItemPl.Equals(obj.ItemPl) _
-                AndAlso CompPl.Equals(obj.CompPl) _
-                AndAlso InsumoPl.Equals(obj.InsumoPl) _
+                AndAlso String.Equals(ItemPl, obj.ItemPl) _
+                AndAlso String.Equals(CompPl, obj.CompPl) _
+                AndAlso String.Equals(InsumoPl, obj.InsumoPl) _
                 AndAlso MesPl.Equals(obj.MesPl) _
                 AndAlso QtdeInsumoPL.Equals(obj.QtdeInsumoPL) _
                 AndAlso PrecoInsumoPL.Equals(obj.PrecoInsumoPL) _
@@ -71,12 +71,12 @@ Namespace SolicitacaoPlanejamento.Classes
         ''' </summary>
         Public Overrides Function GetHashCode() As Integer
             Dim int1 As Object = EmpresaPl.GetHashCode
-            Dim int2 As Object = ObraPl.GetHashCode
+            Dim int2 As Object = If(ObraPl, String.Empty).GetHashCode
             Dim int3 As Object = ProdutoPl.GetHashCode
             Dim int4 As Object = ContratoPl.GetHashCode
-            Dim int5 As Object = ItemPl.GetHashCode
-            Dim int6 As Object = CompPl.GetHashCode
-            Dim int7 As Object = InsumoPl.GetHashCode
+            Dim int5 As Object = If(ItemPl, String.Empty).GetHashCode
+            Dim int6 As Object = If(CompPl, String.Empty).GetHashCode
+            Dim int7 As Object = If(InsumoPl, String.Empty).GetHashCode
             Dim int8 As Object = MesPl.GetHashCode
             Dim int9 As Object = QtdeInsumoPL.GetHashCode
             Dim int10 As Object = PrecoInsumoPL.GetHashCode
