@@ -212,7 +212,7 @@ Partial Public Class TabelasDeReferencia
         pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "SUB", .Descricao = "Subida"} : lista.Add(pTab)
         pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TCH", .Descricao = "Trincheira"} : lista.Add(pTab)
         pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TER", .Descricao = "Terminal"} : lista.Add(pTab)
-        pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TRT", .Descricao = "recho"} : lista.Add(pTab)
+        pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TRT", .Descricao = "Trecho"} : lista.Add(pTab)
         pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TRV", .Descricao = "Trevo"} : lista.Add(pTab)
         pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TUN", .Descricao = "Túnel"} : lista.Add(pTab)
         pTab = New DTOTabela With {.TipoTabela = tipoTabela, .Codigo = "TV", .Descricao = "Travessa"} : lista.Add(pTab)
