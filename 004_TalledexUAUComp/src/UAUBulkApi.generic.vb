@@ -32,7 +32,7 @@ Partial Public Class UAUBulkApi
             Dim properties() = tipo.GetProperties()
             For Each prop In properties
                 ' DataColumn does not accept Nullable property types.
-                dataTable.Columns.Add(New DataColumn(prop.Name, prop.PropertyType))
+                dataTable.Columns.Add(New DataColumn(prop.Name, If(Nullable.GetUnderlyingType(prop.PropertyType), prop.PropertyType)))
             Next
 
             For Each info As T In listInfo
