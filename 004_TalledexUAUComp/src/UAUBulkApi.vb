@@ -73,7 +73,11 @@ Partial Public Class UAUBulkApi
             bulk.con = conexao
         End If
 
-        Return bulk.GerarDatatablePorTabela(TableName)
+        Try
+            Return bulk.GerarDatatablePorTabela(TableName)
+        Finally
+            If conexao Is Nothing AndAlso bulk.con IsNot Nothing Then bulk.con.Close()
+        End Try
     End Function
 
 #End Region
@@ -87,7 +91,9 @@ Partial Public Class UAUBulkApi
     ''' </summary>
     Private Function SqlDbTypeToSystemType(ByVal TipoSqlDb As String) As Type
         Select Case TipoSqlDb
-            Case "varbinary", "binary", "tinyint"
+            Case "varbinary", "binary"
+                Return GetType(Byte())
+            Case "tinyint"
                 Return GetType(Byte)
             Case "varchar", "char", "nvarchar", "nchar", "text", "ntext"
                 Return GetType(String)
@@ -97,7 +103,7 @@ Partial Public Class UAUBulkApi
                 Return GetType(DateTime)
             Case "date"
                 Return GetType(DateTime)
-            Case "DateTimeOffset"
+            Case "datetimeoffset", "DateTimeOffset"
                 Return GetType(DateTimeOffset)
             Case "smallmoney", "money", "numeric", "decimal"
                 Return GetType(Decimal)
@@ -149,7 +155,7 @@ Partial Public Class UAUBulkApi
                 strSQL.AppendLine("SELECT COLUMNPROPERTY(object_id(TABLE_NAME), COLUMN_NAME, 'IsIdentity') AS COLUMN_INCREMENT, COLUMN_NAME, DATA_TYPE, IS_NULLABLE, CHARACTER_MAXIMUM_LENGTH FROM tempdb.INFORMATION_SCHEMA.[COLUMNS] ")
                 ' Doubling single quotes keeps the name inside the literal, e.g. O'X becomes
                 ' 'O''X'.
-                strSQL.AppendFormat("WHERE TABLE_NAME = '{0}' ORDER BY ORDINAL_POSITION ", nomeTabela.Replace("'", "''"))
+                strSQL.AppendFormat("WHERE TABLE_NAME = OBJECT_NAME(OBJECT_ID('tempdb..{0}'), DB_ID('tempdb')) ORDER BY ORDINAL_POSITION ", nomeTabela.Replace("'", "''"))
             Else
                 strSQL.AppendFormat("SELECT COLUMNPROPERTY(object_id(TABLE_NAME), COLUMN_NAME, 'IsIdentity') AS COLUMN_INCREMENT, COLUMN_NAME, DATA_TYPE, IS_NULLABLE, CHARACTER_MAXIMUM_LENGTH FROM {0}INFORMATION_SCHEMA.[COLUMNS] ", IIf(Me.dataBase <> "", Me.dataBase & ".", ""))
                 strSQL.AppendFormat("WHERE TABLE_NAME = '{0}' ORDER BY ORDINAL_POSITION ", nomeTabela.Replace("'", "''"))
@@ -218,7 +224,6 @@ Partial Public Class UAUBulkApi
 
             For cont = 0 To dtTabela.Columns.Count - 1
                 Linha(dtTabela.Columns(cont).ColumnName) = dados.Fields.Item(dtTabela.Columns(cont).ColumnName).Value
-                dados.MoveNext()
             Next
 
             dtTabela.Rows.Add(Linha)
@@ -375,13 +380,19 @@ Partial Public Class UAUBulkApi
                                 ErrosOcorridos.Add(errorRow)
                             ElseIf DetalhamentoErros Then
                                 Try
+                                    Dim erroDivisao As Exception = Nothing
                                     Dim th As New Threading.Thread(Sub()
-                                                                       InsertBulkInsertDividindoDataTable(dt, tabela, transacao, Conexao)
+                                                                       Try
+                                                                           InsertBulkInsertDividindoDataTable(dt, tabela, transacao, Conexao)
+                                                                       Catch exDivisao As Exception
+                                                                           erroDivisao = exDivisao
+                                                                       End Try
                                                                    End Sub, 10000)
                                     th.Start()
                                     ' Waits for the split to finish before the table is
                                     ' cleared in Finally.
                                     th.Join()
+                                    If erroDivisao IsNot Nothing Then Throw erroDivisao
                                 Catch exthreading As Exception
                                     ErrosOcorridos.Add(bulkEx)
                                 End Try
@@ -407,8 +418,8 @@ Partial Public Class UAUBulkApi
             dt.Dispose()
             ' When fecharTransacao is true, the connection is closed even if the caller passed
             ' it in. Errors on close are ignored.
-            If fecharTransacao Then
-                If transacao IsNot Nothing Then transacao.Dispose()
+            If fecharTransacao OrElse Conexao Is Nothing Then
+                If fecharTransacao AndAlso transacao IsNot Nothing Then transacao.Dispose()
                 Try
                     ConexaoBulk.Close()
                     BulkCopy.Close()
@@ -488,15 +499,15 @@ Partial Public Class UAUBulkApi
             dt.ImportRow(dtOrigem.Rows(index))
         Next
 
-        ' Each half is loaded with fecharTransacao true.
-        BulkInsert(dt, tabela, transacao, Conexao, True)
+        ' Each half is loaded with fecharTransacao false.
+        BulkInsert(dt, tabela, transacao, Conexao, False)
         dt.Clear()
 
         For index As Integer = limiteMedio To dtOrigem.Rows.Count - 1
             dt.ImportRow(dtOrigem.Rows(index))
         Next
 
-        BulkInsert(dt, tabela, transacao, Conexao, True)
+        BulkInsert(dt, tabela, transacao, Conexao, False)
         dt.Clear()
     End Sub
 
