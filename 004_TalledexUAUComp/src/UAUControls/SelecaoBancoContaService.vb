@@ -243,7 +243,7 @@ Namespace UAUControls
                               sbSQL.Append(" FROM   CCorrenteLocalArquivo ")
                               sbSQL.Append("  INNER JOIN LocalArquivoBancario ")
                               sbSQL.Append("     ON LocalArquivoBancario.NumLocArqBancario_clab = CCorrenteLocalArquivo.NumLocArqBancario_cla")
-                              sbSQL.Append(" WHERE  CCorrenteLocalArquivo.Empresa_cla = " & Repositorio._ObrUsr.Parameters.Emp_uo.Name)
+                              sbSQL.Append(" WHERE  CCorrenteLocalArquivo.Empresa_cla = CCorrente.Empresa_banco ")
                               sbSQL.Append(" AND LocalArquivoBancario.TipoArq_clab = " & Repositorio._LocalArquivoBancario.Parameters.TipoArq_clab.Name & ")")
                            End If
                      End Select
