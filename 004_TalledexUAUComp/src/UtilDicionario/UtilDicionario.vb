@@ -14,7 +14,7 @@ Namespace UtilDicionario
             Dim resto As Double
             If (Double.TryParse(valor.ToString(), resto)) AndAlso resto >= 0 Then
                 If (((valor - Math.Truncate(valor)) = 0)) Then
-                    Return CInt(valor)
+                    Return resto.ToString("F0")
                 Else
                     Return resto
                 End If
@@ -37,9 +37,9 @@ Namespace UtilDicionario
             'cortamos as casas que excederem o que desejamos
             decimais = decimais.ToString().Substring(0, casaDecimais)
             'concatenamos o valor antes da virgula originalmente
-            resto = String.Format("{0},{1}", Math.Truncate(valor), decimais)
+            resto = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}.{1}", Math.Truncate(valor), decimais)
             'temos o valor com a quantidade de casas decimais desejadas
-            Return Convert.ToDecimal(resto)
+            Return Convert.ToDecimal(resto, System.Globalization.CultureInfo.InvariantCulture)
         End Function
     End Class
 
