@@ -142,10 +142,12 @@ Namespace Utilitarios.BulkSqlUAU
 #Region "Execute SQL"
         Protected Function ExecuteDeletesBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
             If Me.SQLDelete IsNot Nothing Then
-                ' Batches run in parallel, so no order is kept among batches of the same kind. A
+                ' Batches are dispatched in parallel but run one at a time on the shared
+                ' connection, so no order is kept among batches of the same kind. A
                 ' failing batch does not stop the others; its exception is recorded and the
                 ' remaining batches still run.
                 Parallel.ForEach(Me.SQLDelete, Sub(item As List(Of String))
+                                                   SyncLock listaErros
                                                    Try
                                                        ' All statements of a batch go to the server as one
                                                        ' command, so up to 500 statements share one round
@@ -157,6 +159,7 @@ Namespace Utilitarios.BulkSqlUAU
                                                    Catch ex As Exception
                                                        listaErros.Add(New BDExceptions(ex))
                                                    End Try
+                                                   End SyncLock
                                                End Sub)
             End If
             Return listaErros
@@ -164,6 +167,7 @@ Namespace Utilitarios.BulkSqlUAU
         Protected Function ExecuteUpdatesBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
             If Me.SQLUpdate IsNot Nothing Then
                 Parallel.ForEach(Me.SQLUpdate, Sub(item As List(Of String))
+                                                   SyncLock listaErros
                                                    Try
                                                        Dim query = String.Join(";", item.ToArray)
                                                        Me.Conexao.Execute(query)
@@ -172,6 +176,7 @@ Namespace Utilitarios.BulkSqlUAU
                                                    Catch ex As Exception
                                                        listaErros.Add(New BDExceptions(ex))
                                                    End Try
+                                                   End SyncLock
                                                End Sub)
             End If
             Return listaErros
@@ -181,20 +186,23 @@ Namespace Utilitarios.BulkSqlUAU
         Protected Function ExecuteInsertsBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
             If Me.SQLInsert IsNot Nothing Then
                 Parallel.ForEach(Me.SQLInsert, Sub(item As List(Of String))
+                                                   SyncLock listaErros
                                                    Try
                                                        ' item(0) is the header and the rest are value
                                                        ' tuples; joined with commas they form one multi-row
-                                                       ' INSERT per batch. RemoveAt changes the stored
-                                                       ' batch itself, leaving only the tuples in it.
+                                                       ' INSERT per batch. RemoveAt works on a copy, so
+                                                       ' the stored batch keeps its header.
                                                        Dim sintaxeExecute = item(0)
-                                                       item.RemoveAt(0)
-                                                       sintaxeExecute += String.Join(",", item.ToArray)
+                                                       Dim valores = New List(Of String)(item)
+                                                       valores.RemoveAt(0)
+                                                       sintaxeExecute += String.Join(",", valores.ToArray)
                                                        Me.Conexao.Execute(sintaxeExecute)
                                                    Catch ex As SqlException
                                                        listaErros.Add(New BDExceptions(ex))
                                                    Catch ex As Exception
                                                        listaErros.Add(New BDExceptions(ex))
                                                    End Try
+                                                   End SyncLock
                                                End Sub)
             End If
             Return listaErros
@@ -527,7 +535,11 @@ Namespace Utilitarios.BulkSqlUAU
                 Dim RetornoValor As String = String.Empty
                 Select Case obtemColumn.DataType
                     Case GetType(DateTime), GetType(Date), GetType(DateTimeOffset)
-                        RetornoValor = FormatarDataBD(CDate(value), True)
+                        If TypeOf value Is DateTimeOffset Then
+                            RetornoValor = FormatarDataBD(DirectCast(value, DateTimeOffset).DateTime, True)
+                        Else
+                            RetornoValor = FormatarDataBD(CDate(value), True)
+                        End If
                     Case GetType(Decimal), GetType(Single), GetType(Double)
                         RetornoValor = FormatarValorMoedaBD(value)
                     Case GetType(Boolean)
@@ -601,6 +613,7 @@ Namespace Utilitarios.BulkSqlUAU
                 ' Begin does nothing.
                 Me.txQtd = 0
                 If Not Me.TxSql Is Nothing Then Me.TxSql.Rollback()
+                If Not Me.TransactionExterna Then Me.TxSql = Nothing
             End Sub
             Public Sub CommitTransaction() Implements IBDUAUConnection.CommitTransaction
                 If Not Me.TransactionExterna Then
