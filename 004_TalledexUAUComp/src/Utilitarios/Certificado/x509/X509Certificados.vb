@@ -46,6 +46,8 @@ Namespace Utilitarios.Certificado.x509
                     For x = 0 To ColecaoCertificadosX509Value.Count - 1
                         CertificadoDigitalNomeValue.Add(ColecaoCertificadosX509Value.Item(x).SubjectName.Name)
                     Next
+                Else
+                    CertificadoDigitalNomeValue = Nothing
                 End If
             Catch ex As Exception
                 Throw
@@ -173,8 +175,12 @@ Namespace Utilitarios.Certificado.x509
                     Return True
                 End If
                 ' If the provider key is missing, these calls throw and the Catch returns False.
-                Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", True).OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
-                If key.Name Is Nothing Then
+                Dim chaveProvedores As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", False)
+                Dim key As RegistryKey = chaveProvedores.OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
+                chaveProvedores.Close()
+                Dim nomeChave As String = key.Name
+                key.Close()
+                If nomeChave Is Nothing Then
                     Return False
                 Else
                     m_cspParams = New CspParameters(1, "SafeSign Standard Cryptographic Service Provider")
@@ -208,8 +214,12 @@ Namespace Utilitarios.Certificado.x509
                 If CertificadoDigitalTipo(Certificado) <> "A3" Or String.IsNullOrEmpty(NumeroPIN) Then
                     Return True
                 End If
-                Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", True).OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
-                If key.Name Is Nothing Then
+                Dim chaveProvedores As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", False)
+                Dim key As RegistryKey = chaveProvedores.OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
+                chaveProvedores.Close()
+                Dim nomeChave As String = key.Name
+                key.Close()
+                If nomeChave Is Nothing Then
                     Return False
                 Else
                     ' Same steps as InicializarCertificadoV3 except for the provider type passed
@@ -246,9 +256,9 @@ Namespace Utilitarios.Certificado.x509
                     Next
                 Next
 
-                ' Without such a word, the private-key check decides, and the result is A1 unless
-                ' isA3 is True.
-                Dim isA3 = (certificado.HasPrivateKey AndAlso certificado.PrivateKey Is GetType(RSACng))
+                ' Without such a word, the private-key check decides: a key held on a hardware
+                ' device (token or card) gives A3, any other gives A1.
+                Dim isA3 = (certificado.HasPrivateKey AndAlso TypeOf certificado.PrivateKey Is ICspAsymmetricAlgorithm AndAlso DirectCast(certificado.PrivateKey, ICspAsymmetricAlgorithm).CspKeyContainerInfo.HardwareDevice)
                 If Not isA3 Then
                     Return "A1"
                 ElseIf isA3 Then
