@@ -20,6 +20,8 @@ Public Class CopiarObjetoUtil
 
             For Each p As Reflection.PropertyInfo In propriedades
 
+                If Not p.CanRead OrElse Not p.CanWrite OrElse p.GetIndexParameters().Length > 0 Then Continue For
+
                 ' Null columns are skipped only when the direct base type is DAL.Info, using
                 ' IsColumnNull; skipped properties keep the new instance's defaults. IsColumnNull
                 ' is bound late.
@@ -72,11 +74,13 @@ Public Class CopiarObjetoUtil
         Try
 
             Dim objetoRetorno As T
-            Dim tipo As Type = GetType(T)
+            Dim tipo As Type = If(objetoOrigem IsNot Nothing, objetoOrigem.GetType(), GetType(T))
 
             objetoRetorno = CType(Activator.CreateInstance(tipo), T)
 
             For Each p As Reflection.PropertyInfo In tipo.GetProperties()
+
+                If Not p.CanRead OrElse Not p.CanWrite OrElse p.GetIndexParameters().Length > 0 Then Continue For
 
                 Dim valorPropriedade As Object = p.GetValue(objetoOrigem)
                 Dim valorCopiado As Object = Nothing
@@ -86,8 +90,8 @@ Public Class CopiarObjetoUtil
                     Not IsDBNull(valorPropriedade) Then
 
                     ' Value types and strings are shared; other values are copied again.
-                    If p.PropertyType.IsValueType OrElse
-                        p.PropertyType Is GetType(String) Then
+                    If valorPropriedade.GetType().IsValueType OrElse
+                        TypeOf valorPropriedade Is String Then
 
                         valorCopiado = valorPropriedade
 
