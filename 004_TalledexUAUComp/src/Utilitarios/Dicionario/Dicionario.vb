@@ -502,6 +502,7 @@ Public MustInherit Class Dicionario
 
                         If tag.Dicionario.ContainsKey(nomePropriedade) Then
 
+                            valor = Nothing
                             valor = RetornaValorPropriedade(propriedade, tag)
                             'preenchePropriedade do objetoEvento
                             PreenchePropriedade(propriedade, objetoEvento, valor)
@@ -535,6 +536,7 @@ Public MustInherit Class Dicionario
     Sub CarregarDadosEvento(nomeTag As String, ByRef objetoEvento As Object)
 
         Try
+            reportError = New StringBuilder
             objetoEvento = CarregarCamposDaTag(nomeTag, objetoEvento)
 
             If Not IsNothing(reportError) _
