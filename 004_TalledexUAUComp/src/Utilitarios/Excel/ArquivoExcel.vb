@@ -200,6 +200,10 @@ Public Class ArquivoExcel
 
             Return True
         Catch ex As Exception
+            If aplicacao IsNot Nothing Then
+                EncerrarExcel(aplicacao)
+                aplicacao = Nothing
+            End If
             Throw
         End Try
     End Function
@@ -213,11 +217,11 @@ Public Class ArquivoExcel
         Dim oBook As ExcelInterop.Workbook = Nothing
         oApp = New ExcelInterop.Application()
 
-        oBooks = oApp.Workbooks
-
-        oBook = oBooks.Open(Path)
-
         Try
+            oBooks = oApp.Workbooks
+
+            oBook = oBooks.Open(Path)
+
             Dim plan As ExcelInterop.Worksheet
             Dim linha As Integer
             Dim colunas As Integer
@@ -227,12 +231,14 @@ Public Class ArquivoExcel
             Dim dt As New DataTable
             Dim x As String
             Dim linhaInicial As Integer = 1
+            Dim colunasLidas As New List(Of Integer)
             For c As Integer = 1 To colunas
                 x = plan.Cells(1, c).Text
                 ' A header text that already exists is not added again. colunas shrinks by one
-                ' instead, so the data loop reads only the first colunas sheet columns.
+                ' instead, and the data loop reads only the sheet columns kept in colunasLidas.
                 If dt.Columns.IndexOf(x) = -1 Then
                     dt.Columns.Add(x)
+                    colunasLidas.Add(c)
                     ' Data starts at row 2 as soon as any header column was created. With no
                     ' columns, the loop would start at row 1.
                     linhaInicial = 2
@@ -244,13 +250,10 @@ Public Class ArquivoExcel
             For l As Integer = linhaInicial To linha
 
                 Dim dr As DataRow = dt.NewRow
-                ' The upper bound of Parallel.For is exclusive, hence colunas + 1. Each iteration
-                ' writes a different column of the same DataRow.
-                Parallel.For(1, colunas + 1,
-                                Sub(coluna)
-
-                                    dr(coluna - 1) = plan.Cells(l, coluna).Text
-                                End Sub)
+                ' Each table column is filled from the sheet column its header came from.
+                For coluna As Integer = 0 To colunas - 1
+                    dr(coluna) = plan.Cells(l, colunasLidas(coluna)).Text
+                Next
 
                 dt.Rows.Add(dr)
 
@@ -284,8 +287,8 @@ Public Class ArquivoExcel
     ''' Lê o conteúdo de uma planilha Microsoft Excel passando o caminho do arquivo, arquivo, comparando a primeira linha do arquivo não ser vazio "AVIA041 - Lançar ocorrências das cobranças registradas"
     ''' </summary>
     Public Function LerArquivoExcel_2(ByVal ExcelFile As String) As DataTable
+        Dim oApp As New ExcelInterop.Application
         Try
-            Dim oApp As New ExcelInterop.Application
             Dim oSheet As ExcelInterop.Worksheet = Nothing
             oApp.Visible = False
             oApp.ScreenUpdating = False
@@ -359,6 +362,8 @@ Public Class ArquivoExcel
             Return dt
         Catch
             Throw
+        Finally
+            GetExcelProcess(oApp).Kill()
         End Try
     End Function
 
@@ -393,6 +398,7 @@ Public Class ArquivoExcel
 
             Return nomesPlanilhas
         Catch ex As Exception
+            If oApp IsNot Nothing Then GetExcelProcess(oApp).Kill()
             Throw
         End Try
     End Function
@@ -408,6 +414,7 @@ Public Class ArquivoExcel
     End Function
 
     Public Function GerarModeloExcel(ByVal caminho As String, dados As Dictionary(Of String, String())) As ResultadoExecucao
+        Dim oApp As ExcelInterop.Application = Nothing
         Try
             Dim resultadoExecucao As New ResultadoExecucao
             Dim colunasAtual As Integer = 1
@@ -418,7 +425,7 @@ Public Class ArquivoExcel
                 Return resultadoExecucao
             End If
 
-            Dim oApp As New ExcelInterop.Application
+            oApp = New ExcelInterop.Application
             Dim oWkb As ExcelInterop.Workbook
             Dim oSheet As ExcelInterop.Worksheet
 
@@ -473,19 +480,23 @@ Public Class ArquivoExcel
                 Catch
                     ' A save or close failure becomes Sucesso False with no message.
                     resultadoExecucao.Sucesso = False
+                    EncerrarExcel(oApp)
                 End Try
             Else ' caso esteja aberto
                 resultadoExecucao.Mensagem = "O arquivo excel está aberto, feche-o por favor e prossiga com a operação."
                 resultadoExecucao.Sucesso = False
+                EncerrarExcel(oApp)
             End If
             Return resultadoExecucao
 
         Catch ex As Exception
+            If oApp IsNot Nothing Then EncerrarExcel(oApp)
             Throw
         End Try
     End Function
 
     Public Function GerarModeloExcel(ByVal caminho As String, ByVal planilha As Planilha) As ResultadoExecucao
+        Dim oApp As ExcelInterop.Application = Nothing
         Try
             Dim resultadoExecucao As New ResultadoExecucao
             Dim colunasAtual As Integer = 1
@@ -498,7 +509,7 @@ Public Class ArquivoExcel
 
             resultadoExecucao.Sucesso = True
 
-            Dim oApp As New ExcelInterop.Application
+            oApp = New ExcelInterop.Application
             Dim oWkb As ExcelInterop.Workbook
             Dim oSheet As ExcelInterop.Worksheet
 
@@ -547,14 +558,17 @@ Public Class ArquivoExcel
                     Me.releaseObject(oApp)
                 Catch
                     resultadoExecucao.Sucesso = False
+                    EncerrarExcel(oApp)
                 End Try
             Else ' caso esteja aberto
                 resultadoExecucao.Mensagem = "O arquivo excel está aberto, feche-o por favor e prossiga com a operação."
                 resultadoExecucao.Sucesso = False
+                EncerrarExcel(oApp)
             End If
             Return resultadoExecucao
 
         Catch ex As Exception
+            If oApp IsNot Nothing Then EncerrarExcel(oApp)
             Throw
         End Try
     End Function
@@ -567,6 +581,7 @@ Public Class ArquivoExcel
     ''' <param name="rsDados">Caso queira incluir alguma informação na planilha de acordo com a estrutura que está se gerando</param>
     ''' <returns>Retorno do processamento. Sucesso / Fracasso</returns>
     Public Function GerarModeloExcel(ByVal caminho As String, ByVal planilha As Planilha, Optional ByVal rsDados As Recordset = Nothing) As ResultadoExecucao
+        Dim oApp As ExcelInterop.Application = Nothing
         Try
             Dim resultadoExecucao As New ResultadoExecucao
             Dim colunasAtual As Integer = 1
@@ -577,7 +592,7 @@ Public Class ArquivoExcel
                 Return resultadoExecucao
             End If
 
-            Dim oApp As New ExcelInterop.Application
+            oApp = New ExcelInterop.Application
             Dim oWkb As ExcelInterop.Workbook
             Dim oSheet As ExcelInterop.Worksheet
 
@@ -635,14 +650,17 @@ Public Class ArquivoExcel
                     Me.releaseObject(oApp)
                 Catch
                     resultadoExecucao.Sucesso = False
+                    EncerrarExcel(oApp)
                 End Try
             Else ' caso esteja aberto
                 resultadoExecucao.Mensagem = "O arquivo excel está aberto, feche-o por favor e prossiga com a operação."
                 resultadoExecucao.Sucesso = False
+                EncerrarExcel(oApp)
             End If
             Return resultadoExecucao
 
         Catch ex As Exception
+            If oApp IsNot Nothing Then EncerrarExcel(oApp)
             Throw
         End Try
     End Function
@@ -656,6 +674,7 @@ Public Class ArquivoExcel
     ''' <remarks>Para métodos que recebam apenas uma planilha, utilizar esta sobrecarga encapsulando a planilha em um Array
     ''' <example>GerarModeloExcel("C:\teste.xls", {estruturaPlanilha})</example></remarks>
     Public Function GerarModeloExcel(ByVal caminho As String, planilhas As List(Of Planilha)) As ResultadoExecucao
+        Dim oApp As ExcelInterop.Application = Nothing
         Try
             Dim resultadoExecucao As New ResultadoExecucao
             Dim colunasAtual As Integer = 1
@@ -666,7 +685,7 @@ Public Class ArquivoExcel
                 Return resultadoExecucao
             End If
 
-            Dim oApp As New ExcelInterop.Application
+            oApp = New ExcelInterop.Application
 
             resultadoExecucao.Sucesso = True
 
@@ -735,26 +754,29 @@ Public Class ArquivoExcel
             If Not fileExists Then
                 Try
                     oWkb.SaveAs(caminho, ExcelInterop.XlFileFormat.xlWorkbookNormal, , , , False, ExcelInterop.XlSaveAsAccessMode.xlNoChange, , , , , )
-                    oWkb.Close(True)
-
-                    oApp.Quit()
-
                     For index = 1 To oWkb.Sheets.Count
                         releaseObject(oWkb.Sheets(index))
                     Next index
+
+                    oWkb.Close(True)
+
+                    oApp.Quit()
 
                     Me.releaseObject(oWkb)
                     Me.releaseObject(oApp)
                 Catch
                     resultadoExecucao.Sucesso = False
+                    EncerrarExcel(oApp)
                 End Try
             Else ' caso esteja aberto
                 resultadoExecucao.Mensagem = "O arquivo excel está aberto, feche-o por favor e prossiga com a operação."
                 resultadoExecucao.Sucesso = False
+                EncerrarExcel(oApp)
             End If
             Return resultadoExecucao
 
         Catch ex As Exception
+            If oApp IsNot Nothing Then EncerrarExcel(oApp)
             Throw
         End Try
     End Function
@@ -985,6 +1007,15 @@ Public Class ArquivoExcel
         End Try
     End Sub
 
+    Private Sub EncerrarExcel(ByVal oApp As ExcelInterop.Application)
+        Try
+            oApp.DisplayAlerts = False
+            oApp.Quit()
+        Catch
+        End Try
+        releaseObject(oApp)
+    End Sub
+
 #Region "Criação"
 
     ''' <summary>
@@ -1055,17 +1086,17 @@ Public Class ArquivoExcel
 
                     releaseObject(Planilha)
                     releaseObject(arquivo)
+                    aplicacao.Quit()
                 Else
                     aplicacao.Visible = True
                 End If
 
-                aplicacao.Quit()
                 aplicacao = Nothing
             End If
             resultado.Sucesso = True
             Return resultado
         Catch ex As Exception
-            aplicacao.Quit()
+            If aplicacao IsNot Nothing Then EncerrarExcel(aplicacao)
             aplicacao = Nothing
 
             Throw
@@ -1407,9 +1438,9 @@ Public Class ArquivoExcel
         ' corFundo must hold exactly four values, alpha first, otherwise no row is painted.
         If Not corFundo Is Nothing AndAlso corFundo.Length = 4 Then
             For linha As Integer = 2 To workSheet.Dimension.End.Row
-                ' Stripes start at row 2 and paint rows 2, 4, 6 and so on. They stop one column
-                ' before the last used column.
-                Dim range As ExcelRange = workSheet.Cells(linha, 1, linha, workSheet.Dimension.End.Column - 1)
+                ' Stripes start at row 2 and paint rows 2, 4, 6 and so on. They run through the
+                ' last used column.
+                Dim range As ExcelRange = workSheet.Cells(linha, 1, linha, workSheet.Dimension.End.Column)
                 If linhaPar Then
                     range.Style.Fill.PatternType = ExcelFillStyle.Solid
                     range.Style.Fill.BackgroundColor.SetColor(corFundo(0), corFundo(1), corFundo(2), corFundo(3))
