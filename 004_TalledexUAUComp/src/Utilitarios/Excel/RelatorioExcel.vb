@@ -55,7 +55,11 @@ Public Class RelatorioExcel
 
         ' StreamWriter with a path overwrites any existing file.
         sw = New StreamWriter(caminhoArquivo)
-        xsltorg.Transform(doc, Nothing, sw)
+        Try
+            xsltorg.Transform(doc, Nothing, sw)
+        Finally
+            sw.Close()
+        End Try
     End Sub
 
     Public Function CriarArquivoExcelXLSxPorConsulta(ByVal consultaSQL As String, ByVal caminhoArquivo As String) As ResultadoExecucao
