@@ -13,9 +13,9 @@ Namespace Utilitarios.Web.JSON
                 Dim s As New DataContractJsonSerializer(GetType(TType))
                 Using ms As New MemoryStream
                     s.WriteObject(ms, Objeto)
-                    ' Encoding.Default is the machine's ANSI code page. Text from here must be
+                    ' The serializer writes UTF-8. Text from here must be
                     ' read back with the same encoding.
-                    Return System.Text.Encoding.Default.GetString(ms.ToArray())
+                    Return System.Text.Encoding.UTF8.GetString(ms.ToArray())
                 End Using
             Catch
                 Throw
@@ -36,7 +36,7 @@ Namespace Utilitarios.Web.JSON
 
         Public Shared Function Deserializar(StringJSON As String) As TType
             Try
-                Using stream As MemoryStream = New MemoryStream(System.Text.Encoding.Default.GetBytes(StringJSON))
+                Using stream As MemoryStream = New MemoryStream(System.Text.Encoding.UTF8.GetBytes(StringJSON))
                     Dim serializer = New DataContractJsonSerializer(GetType(TType))
                     ' Returns Nothing when the read object is not a TType.
                     Return TryCast(serializer.ReadObject(stream), TType)
@@ -47,8 +47,7 @@ Namespace Utilitarios.Web.JSON
         End Function
 
         ''' <summary>
-        ''' Use this overload when the text did not come from Serializar on the same machine's code
-        ''' page.
+        ''' Use this overload when the text must be read with an encoding other than UTF-8.
         ''' </summary>
         Public Shared Function Deserializar(stringJson As String, encoder As Encoding) As TType
             Try
