@@ -374,7 +374,7 @@ Namespace Utilitarios.Web.XML
             Dim KeyInfoCertificado As KeyInfo
             Dim objAssinaturaXML As SignedXml
             Dim checkAssinaturaXML As XmlDsigEnvelopedSignatureTransform
-            Dim checkC14N As XmlDsigExcC14NTransform
+            Dim checkC14N As XmlDsigC14NTransform
             Dim referenciaAssinatura As Reference
             Dim XmlDigitalSignature As XmlElement
 
@@ -403,7 +403,7 @@ Namespace Utilitarios.Web.XML
                 ' Deve possuir cabeçalho, deslegitimação e canonização.
                 '
                 checkAssinaturaXML = New XmlDsigEnvelopedSignatureTransform
-                checkC14N = New XmlDsigExcC14NTransform
+                checkC14N = New XmlDsigC14NTransform
                 referenciaAssinatura = New Reference()
 
                 '
@@ -550,7 +550,7 @@ Namespace Utilitarios.Web.XML
             Dim tipoCertificado = transformCertificado.CertificadoDigitalTipo(certificado)
             Dim infoChave As New KeyInfo
             Dim checkAssinaturaXML As New XmlDsigEnvelopedSignatureTransform
-            Dim checkC14N As New XmlDsigExcC14NTransform
+            Dim checkC14N As New XmlDsigC14NTransform
             Dim assinaturaXML As Object
             Dim chave As New RSACryptoServiceProvider(New CspParameters(24))
 
@@ -636,7 +636,7 @@ Namespace Utilitarios.Web.XML
             Dim xmlDocumento = Me.RetornaDocumentoXML(textoXML.Trim)
             Dim transforms As New List(Of Transform)() From {
                 New XmlDsigEnvelopedSignatureTransform() With {.Algorithm = "http://www.w3.org/2000/09/xmldsig#enveloped-signature"},
-                New XmlDsigExcC14NTransform() With {.Algorithm = "http://www.w3.org/TR/2001/REC-xml-c14n-20010315"}
+                New XmlDsigC14NTransform() With {.Algorithm = "http://www.w3.org/TR/2001/REC-xml-c14n-20010315"}
             }
 
             Try
@@ -674,7 +674,7 @@ Namespace Utilitarios.Web.XML
             Dim infoChave As New KeyInfo
             Dim transforms As New List(Of Transform)() From {
                 New XmlDsigEnvelopedSignatureTransform() With {.Algorithm = "http://www.w3.org/2000/09/xmldsig#enveloped-signature"},
-                New XmlDsigExcC14NTransform() With {.Algorithm = "http://www.w3.org/TR/2001/REC-xml-c14n-20010315"}
+                New XmlDsigC14NTransform() With {.Algorithm = "http://www.w3.org/TR/2001/REC-xml-c14n-20010315"}
             }
 
             Try
@@ -880,7 +880,7 @@ Namespace Utilitarios.Web.XML
         ''' <param name="chaveURI">Necessário apenas nos casos onde a assinatura ocorre em elementos que recebem o envelope do IBGE. Deve conter o atributo</param>
         Private Function ConfigurarReferenciaCertificadoDigital(chaveURI As String) As Reference
             Dim checkAssinaturaXML As New XmlDsigEnvelopedSignatureTransform
-            Dim checkC14N As New XmlDsigExcC14NTransform
+            Dim checkC14N As New XmlDsigC14NTransform
             Dim referenciaAssinatura As New Reference
 
             Try
