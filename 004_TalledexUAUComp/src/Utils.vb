@@ -134,9 +134,11 @@ Public Class Utils
 
             ' Only checks that the registry key exists. Any exception, such as denied access, also
             ' returns False.
-            If Registry.LocalMachine.OpenSubKey(subkey, False) Is Nothing Then
-                Return False
-            End If
+            Using chave As RegistryKey = Registry.LocalMachine.OpenSubKey(subkey, False)
+                If chave Is Nothing Then
+                    Return False
+                End If
+            End Using
 
             Return True
         Catch
@@ -150,9 +152,11 @@ Public Class Utils
             Dim subkey As String
             subkey = "SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\"
 
-            If Registry.LocalMachine.OpenSubKey(subkey, False) Is Nothing Then
-                Return False
-            End If
+            Using chave As RegistryKey = Registry.LocalMachine.OpenSubKey(subkey, False)
+                If chave Is Nothing Then
+                    Return False
+                End If
+            End Using
 
             Return True
         Catch
