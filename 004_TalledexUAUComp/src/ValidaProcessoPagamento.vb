@@ -253,6 +253,7 @@ End Class
                 End If
                 Me._parc_proc.MoveNext()
             Loop
+            Me._parc_proc.DefaultView.MoveFirst()
             retorno.Sucesso = True
             retorno.LimparMensagem()
             Return retorno
@@ -397,7 +398,7 @@ End Class
                 _valorParcProc += Me._contas_pagas.ValorProc_Pag
                 Me._contas_pagas.MoveNext()
             Loop
-            Me._parc_proc.DefaultView.MoveFirst()
+            Me._contas_pagas.DefaultView.MoveFirst()
 
             Dim _TotAdCont As Double = 0
             Dim _TotalDif As Double = 0
@@ -477,7 +478,7 @@ End Class
                 _valorParcProc += Me._contas_pagas.ValorProc_Pag
                 Me._contas_pagas.MoveNext()
             Loop
-            Me._parc_proc.DefaultView.MoveFirst()
+            Me._contas_pagas.DefaultView.MoveFirst()
 
             Dim gercontratos As New GerContratos
 
