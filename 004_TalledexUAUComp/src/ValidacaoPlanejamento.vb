@@ -35,8 +35,8 @@ Public Class ValidacaoPlanejamento
     Public ReadOnly Property EmpresaObra As String
         Get
             ' The stored string starts with a comma, which Remove drops. Before any pair is
-            ' recorded the string is empty and Remove throws ArgumentOutOfRangeException.
-            Return EmpresaObraValue.Remove(0, 1)
+            ' recorded the string is empty and an empty value is returned.
+            Return If(EmpresaObraValue.Length > 0, EmpresaObraValue.Remove(0, 1), "")
         End Get
     End Property
 
@@ -233,10 +233,9 @@ Public Class ValidacaoPlanejamento
 
             Else
 
-                ' The comparison is against the values already pending for this key, not the
-                ' database values. Repeating a call with the same coefficient and price takes the
-                ' entry out of the list.
-                If _ListaAprovacaoPlanej(indice).QtdeInsumoPL = coeficiente And _ListaAprovacaoPlanej(indice).PrecoInsumoPL = preco Then
+                ' The comparison is against the database values stored for this key. Returning to
+                ' the stored coefficient and price takes the entry out of the list.
+                If _ListaAprovacaoPlanej(indice).CoefAnterior = coeficiente And _ListaAprovacaoPlanej(indice).PrecoAnterior = preco Then
                     ''retirando da Lista caso o valor seja igual ao Planejado, retornando para o valor de origem
                     Remover(_ListaAprovacaoPlanej(indice))
                 Else
