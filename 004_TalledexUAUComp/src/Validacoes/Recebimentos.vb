@@ -489,7 +489,12 @@ Namespace Validacoes
 
             Dim sqlCmd As String = $"
          SELECT VendaHist.Empresa_vhist, VendaHist.Obra_vhist, VendaHist.NumVend_vhist, MAX(VendaHist.Num_vhist) AS Num_vhist, MAX(VendaHist.DataMnt_vhist) AS DataMnt_vhist
-              , MAX(VendaHist.TipoMnt_vhist) AS TipoMnt_vhist, MIN(VendaHist.DataVen_vhist) AS DataVen_vhist
+              , (SELECT TOP 1 UltHist.TipoMnt_vhist
+                 FROM VendaHist AS UltHist
+                 WHERE UltHist.Empresa_vhist = VendaHist.Empresa_vhist
+                   AND UltHist.Obra_vhist    = VendaHist.Obra_vhist
+                   AND UltHist.NumVend_vhist = VendaHist.NumVend_vhist
+                 ORDER BY UltHist.Num_vhist DESC) AS TipoMnt_vhist, MIN(VendaHist.DataVen_vhist) AS DataVen_vhist
          FROM VendaHist
          INNER JOIN fn_listEmpObrNum('{listaEmpObrNum}',',') AS EmpObrNum
             ON  VendaHist.Empresa_vhist = EmpObrNum.Empresa
