@@ -183,11 +183,12 @@ Imports System.Text
             resExecucao.Sucesso = True
 
             ' Tratar a validação para o caso de definir o banco de horas sem data de término da vigência
-            If (Not String.IsNullOrEmpty(fim)) Then
+            If (String.IsNullOrEmpty(fim)) Then
                 bancoHoraSindicato = gerBancoHoras.ConsultarSindicatosPorBancoHora(codBancoHoras)
                 While Not bancoHoraSindicato.EOF
 
-                    If gerBancoHoras.ConsultaSeExistemDoisBancoHoraSindSemDataTermino(bancoHoraSindicato.DataInicio_bhs, bancoHoraSindicato.CodSind_bhs, bancoHoraSindicato.CodEmp_bhs).RowCount > 0 Then
+                    ' The query also finds this bank's own link when it has no end date.
+                    If gerBancoHoras.ConsultaSeExistemDoisBancoHoraSindSemDataTermino(bancoHoraSindicato.DataInicio_bhs, bancoHoraSindicato.CodSind_bhs, bancoHoraSindicato.CodEmp_bhs).RowCount > If(bancoHoraSindicato.IsColumnNull("DataTermino_bhs"), 1, 0) Then
                         ' mensagemGeral also works as a flag, so the heading and the failure are
                         ' added once, before the first listed link.
                         If String.IsNullOrEmpty(mensagemGeral) Then
@@ -1197,9 +1198,11 @@ Imports System.Text
                     dtMesFolha = CDate("01/" & beanBH.MesFolha)
 
                     msgValidacao = New StringBuilder
-                    ' The permission is rechecked for every item. When it is granted,
-                    ' msgFuncionario is reset to empty.
-                    msgFuncionario = Me.ValidarPermissao(EnumPermissaoUAU.Inclusao, "FLMOVBANCOHORA", usuario)
+                    ' The permission is checked while no message is held, so a message set by
+                    ' an earlier item is kept.
+                    If String.IsNullOrEmpty(msgFuncionario) Then
+                        msgFuncionario = Me.ValidarPermissao(EnumPermissaoUAU.Inclusao, "FLMOVBANCOHORA", usuario)
+                    End If
 
                     'Validação-01: Não pode realizar a compensação caso já exista um registro de compensação para o mesmo funcionário + mês folha
                     If gerBH.ConsultarCompensacaoPorMesFolha(beanBH.NumCapRH, "01/" & beanBH.MesFolha).RowCount > 0 Then
@@ -1214,9 +1217,8 @@ Imports System.Text
 
                     'Validação-02: Não pode gravar o lançamento do banco de horas, caso o mês folha esteja fechado
                     If gerEmpresa.VerificaSeEmMesFechado(beanBH.Empresa, dtMesFolha) Then
-                        ' msgFuncionario holds one message at a time. A later failing check, or
-                        ' the next item's permission result, replaces it, so only the last value
-                        ' set is reported.
+                        ' msgFuncionario holds one message at a time. A later failing check
+                        ' replaces it, so only the last value set is reported.
                         msgFuncionario = String.Format(" O mês folha {0} está fechado.", beanBH.MesFolha.ToString) & vbCrLf
                     End If
                     'Validação-03: Não pode alterar, inserir ou excluir um lançamento se existir um calculo posterior para o mês folha ou mês posterior
@@ -1238,9 +1240,8 @@ Imports System.Text
 
             'Verificar se já não houve um erro que impedirá a inserção do lançamento do banco de horas
             If Not String.IsNullOrEmpty(msgFuncionario) Or Not String.IsNullOrEmpty(msgFuncionarioParaRetorno) Then
-                ' The duplicate heading is always placed first, even when only msgFuncionario
-                ' carries a message.
-                msgGeralFuncionario = msgGeralFuncionario & msgFuncionarioParaRetorno
+                ' The duplicate heading is placed first only when a duplicate was found.
+                msgGeralFuncionario = If(String.IsNullOrEmpty(msgFuncionarioParaRetorno), "", msgGeralFuncionario & msgFuncionarioParaRetorno)
                 resExecucao.Mensagem = msgGeralFuncionario & msgFuncionario
                 Return resExecucao
             End If
