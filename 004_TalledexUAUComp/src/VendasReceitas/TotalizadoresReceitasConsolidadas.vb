@@ -66,11 +66,11 @@ Public Class TotalizadoresReceitasConsolidadas
         Dim LoInfoMetodo As Reflection.MethodInfo
         Dim LsRetorno As String
 
-        ' Type.GetType with a name that is not assembly-qualified only searches this assembly and
-        ' mscorlib. The class also needs a public parameterless constructor. Example: Comp,
+        ' The type is looked up in this assembly and mscorlib, then in the assemblies already
+        ' loaded. The class also needs a public parameterless constructor. Example: Comp,
         ' "VendasReceitas", "TotalizadoresReceitasConsolidadas" gives
         ' "Talledex.UAU.Comp.VendasReceitas.TotalizadoresReceitasConsolidadas".
-        LoInstanciaClasse = Activator.CreateInstance(Type.GetType(String.Format("Talledex.UAU.{0}.{1}.{2}", LocalClasse.ToString(), NomeNameSpace, NomeClasse)))
+        LoInstanciaClasse = Activator.CreateInstance(BuscarTipo(String.Format("Talledex.UAU.{0}.{1}.{2}", LocalClasse.ToString(), NomeNameSpace, NomeClasse)))
         LoInfoMetodo = LoInstanciaClasse.GetType().GetMethod(NomeMetodo)
         LsRetorno = String.Empty
 
@@ -89,6 +89,17 @@ Public Class TotalizadoresReceitasConsolidadas
             Throw
 
         End Try
+    End Function
+
+    Private Shared Function BuscarTipo(ByVal NomeCompleto As String) As Type
+        Dim LoTipo As Type = Type.GetType(NomeCompleto)
+        If LoTipo Is Nothing Then
+            For Each LoAssembly As Assembly In AppDomain.CurrentDomain.GetAssemblies()
+                LoTipo = LoAssembly.GetType(NomeCompleto)
+                If LoTipo IsNot Nothing Then Exit For
+            Next
+        End If
+        Return LoTipo
     End Function
 
 #Region "Consultas Select"
