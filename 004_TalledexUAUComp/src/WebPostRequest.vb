@@ -142,10 +142,12 @@ Public Class WebPostRequest
             ' Statuses 4xx and 5xx have already thrown WebException from GetResponse. Only other
             ' non-200 replies reach the Else branch.
             If Response.StatusCode = HttpStatusCode.OK Then
-                Dim responseStream As StreamReader = New StreamReader(Response.GetResponseStream(),
+                Using responseStream As StreamReader = New StreamReader(Response.GetResponseStream(),
                                                                       Encoding.GetEncoding(encode))
-                responseMessage = responseStream.ReadToEnd()
+                    responseMessage = responseStream.ReadToEnd()
+                End Using
             Else
+                Response.GetResponseStream().Close()
                 Throw New Exception(
                     "Status da resposta de requisição: " & CInt(Response.StatusCode) & " - " &
                     Response.StatusDescription)
