@@ -118,8 +118,9 @@ Public Class XArrayNet
 
             'validação da chave na lista de valores
             Dim chave As String
-            ' pos2 = -1 means no second position, so Value(1, -1) uses key "1".
-            If pos2 = -1 Then
+            ' pos2 = -1 means no second position, so Value(1, -1) uses key "1", unless the second
+            ' dimension allows -1.
+            If pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1) Then
                 chave = pos1
                 ValidaValorInformado(pos1)
             Else
@@ -137,7 +138,7 @@ Public Class XArrayNet
             Dim chave As String
 
             '' validação da chave
-            If pos2 = -1 Then
+            If pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1) Then
                 chave = pos1
                 ValidaValorInformado(pos1)
             Else
