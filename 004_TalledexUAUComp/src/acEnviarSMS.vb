@@ -179,6 +179,7 @@ Public Class acEnviarSMS
         Dim nomeMsgFormatada As String = String.Empty
         Dim oGerInfoUAu As New GerInfoUAU
         Dim dsTempDadosSms As New DataSet
+        Dim linhasEnviadas As New List(Of DataRow)
 
         Dim InfoAgedamento = New InfoUAUAgendamento
         ' This runs before the Try, so a failure here is neither logged to logAgend nor raised as
@@ -197,6 +198,13 @@ Public Class acEnviarSMS
             ' Here cfg is used only for LimiteCaracteresMsg. EnviarSMS reads the settings again
             ' for sending.
             Dim cfg = ObterConfiguracaoSMS()
+            If IsNothing(cfg) Then
+                Dim msgConfigVazia As String = "As configurações de envio de SMS estão vazias. Verifique as configurações no menu Configuração, aba SMS do Gerenciador InfoUau."
+                logAgend.AdicionarItem(EnumStatusEvento.Alerta, msgConfigVazia)
+                logAgend.AdicionarEvento(EnumStatusEvento.Alerta, msgConfigVazia, "SMS")
+                logAgend.FinalizandoExecucao(EnumStatusEvento.OK, "SMS")
+                Exit Sub
+            End If
 
             'Configura a mensagem que será enviada para cada registro
             Dim param = New Parametro(_InfoSMS.NumIAgd_Isms)
@@ -250,6 +258,7 @@ Public Class acEnviarSMS
                     ' The phone fills both seunum and celular. In these custom formats "/" and ":"
                     ' become the current culture's separators, and HH is the 24-hour clock.
                     AdicionarItemDataTable(CType(drv(_InfoSMS.CampoCelular_psms), String), CType(drv(_InfoSMS.CampoCelular_psms), String), nomeMsgFormatada, _InfoSMS.DataHoraEnvio_psms.ToString("dd/MM/yyyy"), _InfoSMS.DataHoraEnvio_psms.ToString("HH:mm"))
+                    linhasEnviadas.Add(drv.Row)
 
                     logAgend.AdicionarItem(EnumStatusEvento.OK, "SMS adicionado para envio: " & drv(_InfoSMS.CampoCelular_psms) & " DataHoraEnvio configurado no agendamento: " & _InfoSMS.DataHoraEnvio_psms.ToString("dd/MM/yyyy HH:mm"))
                     logAgend.AdicionarEvento(EnumStatusEvento.OK, "SMS adicionado para envio: " & drv(_InfoSMS.CampoCelular_psms) & " DataHoraEnvio configurado no agendamento: " & _InfoSMS.DataHoraEnvio_psms.ToString("dd/MM/yyyy HH:mm"), "SMS")
@@ -336,10 +345,9 @@ Public Class acEnviarSMS
                         logAgend.AdicionarEvento(EnumStatusEvento.OK, "Registrando atendimento automático item " + _
                                                                        itemX.ToString + " Linhas: " & param.DsDadosRetornados.Tables(0).Rows.Count, "SMS")
 
-                        ' Pairs the itemX-th sent row with the itemX-th row of
-                        ' param.DsDadosRetornados by position. Column 2 holds the text as sent,
-                        ' after cutting.
-                        OnEventoOcorrido(param.DsDadosRetornados.Tables(0).Rows(itemX), CType(oItem(2), String), Enumeradores.TipoEventoInfoUAU.EnvioSMS)
+                        ' Pairs the itemX-th sent row with the query row it was built from.
+                        ' Column 2 holds the text as sent, after cutting.
+                        OnEventoOcorrido(linhasEnviadas(itemX), CType(oItem(2), String), Enumeradores.TipoEventoInfoUAU.EnvioSMS)
                         itemX += 1
                     Next
                 End If
