@@ -42,7 +42,7 @@ Public Class clsCrypto
             ' A-Z a-z 0-9 + / =
             Return System.Convert.ToBase64String(ms.ToArray)
         Catch ex As Exception
-            Return ex.Message
+            Throw
         End Try
     End Function
 
@@ -79,7 +79,7 @@ Public Class clsCrypto
             ' uma String.
             Return System.Text.Encoding.UTF8.GetString(ms.ToArray)
         Catch ex As Exception
-            Return ex.Message
+            Throw
         End Try
     End Function
 
@@ -175,7 +175,7 @@ Public Class clsCrypto
             ' uma String.
             Return System.Text.Encoding.UTF8.GetString(ms.ToArray)
         Catch ex As Exception
-            Return ex.Message
+            Throw
         End Try
     End Function
 
