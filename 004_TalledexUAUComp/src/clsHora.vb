@@ -37,7 +37,7 @@ Public Class clsHora
             Case EnumTipoValor.TotalEmMinutos
                 ' The minutes are the fraction of an hour times 60, so 135 gives 2 hours and (2.25
                 ' - 2) * 60 = 15 minutes.
-                Hora = Valor \ 60
+                Hora = CInt(Math.Floor(Valor / 60))
                 Min = (Valor / 60 - Hora) * 60
                 Horas = Hora
                 Minutos = Min
