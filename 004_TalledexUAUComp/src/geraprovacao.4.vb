@@ -50,7 +50,7 @@ Partial Public Class GerAprovacao
                 confEmpr = op.ConsultarConfigEmpresaPorChave(empresa, 0, "WAprovacaoPedidoExtrapolado")
 
                 If confEmpr.RowCount > 0 AndAlso
-                     confEmpr.Valor_cfg > 0 Then
+                     Dbl(confEmpr.Valor_cfg) > 0 Then
                     Return New AprovEmpresa
                 End If
             End If
