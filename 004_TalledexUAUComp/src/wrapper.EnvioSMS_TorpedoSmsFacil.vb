@@ -130,6 +130,7 @@ Public Class EnvioSMS_TorpedoSmsFacil
 						' adds one result entry. For example, 2500 valid numbers are sent as 1000,
 						' 1000 and 500, giving 3 entries.
 						If quantEnvios >= limiteEnvio Then
+							msgRetorno = New Mensagem
 							Dim listaNum() As String = listaNumeros.ToArray()
 							' A failing full batch is recorded as Erro and the loop goes on with
 							' the next batch.
@@ -180,6 +181,7 @@ Public Class EnvioSMS_TorpedoSmsFacil
 				' failure propagates to the outer catch and the entries of earlier batches are not
 				' returned.
 				If quantEnvios > 0 Then
+					msgRetorno = New Mensagem
 					Dim listaNum() As String = listaNumeros.ToArray()
 
 					Dim resultado_SMS_TorpedoSmsFacil As New EnviarSMSBase
@@ -220,6 +222,7 @@ Public Class EnvioSMS_TorpedoSmsFacil
 					numCelular = dadosSMS.Tables(0).Rows(i)("celular").ToString
 
 					If Not String.IsNullOrEmpty(numCelular) Then
+						msgRetorno = New Mensagem
 						info.Mensagem_psms = dadosSMS.Tables(0).Rows(i)("mensagem").ToString
 						info.NumCelular_psms = dadosSMS.Tables(0).Rows(i)("celular").ToString
 
