@@ -47,10 +47,9 @@ Public Class GerPlanoIndexador
     Private Function BuscarPlanoIndexadorComCacheEmpresaEEobra(ByVal Empresa_pidx As Integer, ByVal ObraVen_pidx As String, ByVal NumVen_pidx As Integer, ByVal NumHistorico_ven As Integer) As List(Of ItemPlanoIndexador)
         Try
             ' This is the dictionary key for one sale. For company 1, project "OB01", sale 25 and
-            ' history 0, the key is "1-OB01-25-False". Only NumHistorico_ven > 0 goes into the
-            ' key, so every positive history number of a sale shares one entry, and the first one
-            ' loaded is what later calls get.
-            Dim ChaveVendas As String = Empresa_pidx & "-" & ObraVen_pidx & "-" & NumVen_pidx & "-" & (NumHistorico_ven > 0)
+            ' history 0, the key is "1-OB01-25-False". A positive history number is appended, as in
+            ' "1-OB01-25-True-2", so each history number of a sale has its own entry.
+            Dim ChaveVendas As String = Empresa_pidx & "-" & ObraVen_pidx & "-" & NumVen_pidx & "-" & (NumHistorico_ven > 0) & If(NumHistorico_ven > 0, "-" & NumHistorico_ven, "")
             ' This marks a company and project whose current plans have all been loaded. Once it
             ' is set, a sale with no entry in DicVendas returns Nothing without another query.
             Dim ChaveempresaObraCache As String = Empresa_pidx & "-" & ObraVen_pidx & "-" & (NumHistorico_ven > 0)
@@ -405,9 +404,9 @@ Public Class GerPlanoIndexador
                     ListaVendas.Add(temp)
                     I = ListaVendas.Count - 1
                 Else
-                    ' TryRemove writes the removed dictionary entry into temp, or Nothing when
-                    ' there was none. That value is what gets re-added at the end.
-                    DicVendas.TryRemove(ChaveDic, temp)
+                    ' TryGetValue writes the current dictionary entry into temp, or Nothing when
+                    ' there was none. That value is what gets added at the end when the key is absent.
+                    DicVendas.TryGetValue(ChaveDic, temp)
                 End If
                 ListaVendas.Item(I).Historico = False
                 ListaVendas.Item(I).Empresa_pidx = Empresa_pidx
@@ -418,7 +417,9 @@ Public Class GerPlanoIndexador
                 End If
                 Dim Novo As ItemPlanoIndexador
                 Novo = New ItemPlanoIndexador(Data_pidx, IdxReaj_pidx, GrupoIdx_pidx, Tipo_idx, 0, Empresa_pidx, ObraVen_pidx, NumVen_pidx)
-                ListaVendas.Item(I).ListaPlanoIndexador.Add(Novo)
+                SyncLock ListaVendas.Item(I).ListaPlanoIndexador
+                    ListaVendas.Item(I).ListaPlanoIndexador.Add(Novo)
+                End SyncLock
                 DicVendas.TryAdd(ChaveDic, temp)
             End SyncLock
         Catch ex As Exception
