@@ -212,7 +212,7 @@ Public Class GerValIdx
                                             .UsrCad_vi = o.UsrCad_vi, .Valor_vi = o.Valor_vi}).ToList()
 
     Catch ex As Exception
-      Return New List(Of CalculoValIdx)()
+      Throw
     End Try
   End Function
 
@@ -323,8 +323,8 @@ Public Class GerValIdx
       Return (From o In result Order By o.Data_vi Ascending).ToList()
 
     Catch ex As Exception
-      ' Any failure yields an empty list, so ValIdxAcum then returns 1.
-      Return New List(Of CalculoValIdx)()
+      ' Any failure is passed on to the caller.
+      Throw
     End Try
   End Function
 
@@ -441,7 +441,7 @@ Public Class GerValIdx
         ' entry. This keeps the increasing result from ever going down. A zero period makes
         ' Integer Mod throw DivideByZeroException, which the handler below reports as zeroed
         ' values.
-        If intMes > 0 Then
+        If intMes > 0 OrElse o Is vet.Last Then
           If intMes Mod intPeriodoMesReajuste = 0 OrElse o Is vet.Last Then 'MUDANÇA DE MES
 
             If dblProduto > dblProdutoAnt Then
