@@ -221,11 +221,11 @@ Partial Public Class RotinasCalcParcela
                         dblSegTxDeJuros = UAUMath.ConverterSngDbl(dblSegTxDeJuros) / (12 * (IIf(Aux1 = 0, 1, Aux1)))
                     End If
                 Else
-                    ' With a nonzero interval the exponent reduces to 1/12, e.g. 1.12^(1/12)-1 is
-                    ' about 0.0095.
-                    dblTxDeJuros = ((1 + UAUMath.ConverterSngDbl(dblTxDeJuros)) ^ (Aux1 / CDbl(12 * (IIf(Aux1 = 0, 1, Aux1))))) - 1
+                    ' The exponent is 1 over 12 times the interval, e.g. with an interval of 1,
+                    ' 1.12^(1/12)-1 is about 0.0095.
+                    dblTxDeJuros = ((1 + UAUMath.ConverterSngDbl(dblTxDeJuros)) ^ (1 / CDbl(12 * (IIf(Aux1 = 0, 1, Aux1))))) - 1
                     If blnIsSegTaxa Then
-                        dblSegTxDeJuros = ((1 + UAUMath.ConverterSngDbl(dblSegTxDeJuros)) ^ (Aux1 / CDbl(12 * (IIf(Aux1 = 0, 1, Aux1))))) - 1
+                        dblSegTxDeJuros = ((1 + UAUMath.ConverterSngDbl(dblSegTxDeJuros)) ^ (1 / CDbl(12 * (IIf(Aux1 = 0, 1, Aux1))))) - 1
                     End If
                 End If
 
