@@ -373,9 +373,8 @@ Partial Public Class RotinasCalcParcela
                     ' the same day gives -1 and two days later gives -3.
                     lngDiffDt = -CLng(DateDiff(DateInterval.Day, dtmIniPar, dtmIniJur) + 1)
 
-                ElseIf Microsoft.VisualBasic.DateAndTime.Day(dtmIniJur) > Microsoft.VisualBasic.DateAndTime.Day(dtmIniPar) Then
-                    ' Only the day of the month is compared here, so a later date with a smaller
-                    ' or equal day number gives 0.
+                ElseIf dtmIniJur > dtmIniPar Then
+                    ' The whole dates are compared here, so only the same date gives 0.
                     lngDiffDt = -CLng(DateDiff(DateInterval.Day, dtmIniPar, dtmIniJur) + 1)
 
                 Else
