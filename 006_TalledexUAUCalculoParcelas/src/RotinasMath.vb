@@ -272,6 +272,7 @@ Public Class RotinasMath
             If blnInfo Then
                 oTV = oTVenc
             Else
+                intPos = If(GlobaisParcelas.ListaTvenc.ContainsKey(strTVenc), 0, -1)
                 If intPos = -1 Then
                     Throw New Exception("Não foi possível localizar o Tipo de Vencimento: " & strTVenc)
                 End If
