@@ -136,7 +136,7 @@ Public Class CancelarEntrega
                 For Each processo In _listaItensCancelar
                     ' The position is taken before any removal, so it refers to the list as it was
                     ' when the loop started.
-                    Dim indexProcesso = _listaItensCancelar.IndexOf(processo)
+                    Dim indexProcesso = "|" & CStr(_listaItensCancelar.IndexOf(processo)) & "|"
 
                     ' Only document types 0 and 2 and the four TipoProcesso values can be
                     ' cancelled here. Any other type is dropped without a message.
@@ -249,7 +249,8 @@ Public Class CancelarEntrega
                     End If
                 Next
                 If processosRemocao.ToString <> "" Then
-                    _listaItensCancelar.RemoveAll(Function(processo) processosRemocao.ToString.Contains(_listaItensCancelar.IndexOf(processo)))
+                    Dim listaOriginal As New List(Of ItemEntregaCancelar)(_listaItensCancelar)
+                    _listaItensCancelar.RemoveAll(Function(processo) processosRemocao.ToString.Contains("|" & CStr(listaOriginal.IndexOf(processo)) & "|"))
                 End If
             Else
 
@@ -272,7 +273,7 @@ Public Class CancelarEntrega
                             resultadoExecucao.Mensagem = "Item(ns): " & item.insumo
                             If resultadoExecucao.Sucesso = False Then
                                 msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                                Continue For
+                                Exit For
                             End If
                         Else
                             msgVerificacoes.Clear()
