@@ -143,6 +143,7 @@ Public Class DescontoCreditoDevolucao
         Try
             ' Loads the linked discount of this return so its NumEdm_acd can be set.
             oAcrescentandoDescontoProc.ConsultarAcrescDescProc(empresa, obra, processo, devolucao, -1, TipoDesconto.vinculado)
+            oAcrescentandoDescontoProcInfo = oAcrescentandoDescontoProc.GetInfoData
             oAcrescentandoDescontoProcInfo.NumEdm_acd = NumEdm_acd
             oAcrescentandoDescontoProc.Alter(oAcrescentandoDescontoProcInfo)
         Catch ex As Exception
@@ -616,6 +617,8 @@ Public Class DescontoCreditoDevolucao
                             ' Result blocks until EnviarEmail has finished.
                             oResult.Mensagem = EnviarEmail(oEmailMensagem, usuarioLogado).Result.ToString
                         End If
+                        oStrMensagem = New StringBuilder
+                        oEmailMensagem = New EmailMensagem
                         total = oCreditoFornecedorDTO.saldoFinal
                         .Obra = item.Obra
                     End If
@@ -667,6 +670,7 @@ Public Class DescontoCreditoDevolucao
             oResult.Sucesso = True
             Return oResult
         Catch ex As Exception
+            oResult.Sucesso = False
             oResult.Mensagem = "Erro na rotina: EnviarEmailParaFornecedor()"
             Return oResult
         End Try
@@ -718,6 +722,7 @@ Public Class DescontoCreditoDevolucao
             oResult.Sucesso = True
             Return oResult
         Catch ex As Exception
+            oResult.Sucesso = False
             oResult.Mensagem = "Erro na rotina: EnviarEmailParaFornecedorPorLista()"
             Return oResult
         End Try
