@@ -1083,7 +1083,7 @@ Namespace DevolucaoDeMaterial
 
                     somaParcelas += valorParcelaAfetada
                     If parcela.Equals(parcelasAPagar.Last) AndAlso somaParcelas <> totalAPagar Then
-                        valorParcelaAfetada -= (totalAPagar - somaParcelas)
+                        valorParcelaAfetada += (totalAPagar - somaParcelas)
                     End If
 
                     ' The installment is altered here, one at a time. The discount rows are saved
@@ -1988,8 +1988,8 @@ Namespace DevolucaoDeMaterial
 #End Region
 
         ''' <summary>
-        ''' Only the process of the first group is queried. IDs are collected from its discount rows
-        ''' where NumEdm_acd is not null.
+        ''' Every process in the list is queried. IDs are collected from their discount rows where
+        ''' NumEdm_acd is not null.
         ''' </summary>
         Public Function VerificarSeProcessoUtilizouCreditoDeDevolucao()
 
@@ -2000,8 +2000,9 @@ Namespace DevolucaoDeMaterial
                     Return False
                 End If
 
-                For Each numeroProcesso As Integer In (From x In listaItensDevolucao.GroupBy(Function(x) x.NumeroProcesso).First Select numProc = x.NumeroProcesso).Distinct.ToList
-                    Dim creditos As List(Of AcrescDesc_ProcInfo) = gerProcPagamento.ConsultarAcrescDescProc(listaItensDevolucao.First.Empresa, listaItensDevolucao.First.Obra, numeroProcesso, 0, 1, -1).GetToList(Of AcrescDesc_ProcInfo)()
+                For Each numeroProcesso As Integer In (From x In listaItensDevolucao Select numProc = x.NumeroProcesso).Distinct.ToList
+                    Dim itemProcesso As ItemDevolucao = listaItensDevolucao.First(Function(i) i.NumeroProcesso = numeroProcesso)
+                    Dim creditos As List(Of AcrescDesc_ProcInfo) = gerProcPagamento.ConsultarAcrescDescProc(itemProcesso.Empresa, itemProcesso.Obra, numeroProcesso, 0, 1, -1).GetToList(Of AcrescDesc_ProcInfo)()
                     Me._IDsCreditoDevolucaoUtilizados.AddRange((From x In creditos.FindAll(Function(x) Not x.IsColumnNull("NumEdm_acd")) Select x.NumEdm_acd).ToList)
                 Next
 
