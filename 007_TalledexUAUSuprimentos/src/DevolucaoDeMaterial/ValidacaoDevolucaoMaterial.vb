@@ -91,15 +91,15 @@ Namespace DevolucaoDeMaterial
                             End If
                         End If
 
-                        Processo = CType(row.Num_Proc, String)
                         If valorItens > 0 Then
-                            If CType(Processo, Double) <> row.Num_Proc Then
+                            If Processo <> CType(row.Num_Proc, String) Then
                                 resultadoValidacaoMsg = Me.ValidarConfirmacaoParcela(row.Empresa_proc, row.Obra_Proc, row.Num_Proc)
                                 If resultadoValidacaoMsg.Sucesso = False Then
                                     resultadoValidacao.Sucesso = resultadoValidacaoMsg.Sucesso
                                     resultadoValidacao.Mensagem = resultadoValidacaoMsg.Mensagem
                                 End If
                             End If
+                            Processo = CType(row.Num_Proc, String)
 
                             ' The NF number comes from the first item for every installment row.
                             ' The accounting-close check uses the month of that NF's emission
@@ -521,6 +521,7 @@ Namespace DevolucaoDeMaterial
                     ' Cursor advance; without it the loop never ends.
                     oItemProcSi.MoveNext()
                 End While
+                validacao.Sucesso = True
                 Return validacao
             Catch ex As System.Exception
                 Throw
@@ -721,7 +722,7 @@ Namespace DevolucaoDeMaterial
         End Function
 
         ''' <summary>
-        ''' Queries the process value only when the process number differs from the cached item's,
+        ''' Queries the process value only when the process, company or site differs from the cached item's,
         ''' then compares exactly as Double. Any difference, even in the last decimal, fails.
         ''' </summary>
         Private Function VerificarValorProcesso(ByVal item As ItemDevolucao) As ResultadoExecucao
@@ -730,7 +731,7 @@ Namespace DevolucaoDeMaterial
 
             Try
 
-                If item.NumeroProcesso <> Me.itemAnterior.NumeroProcesso Then
+                If item.NumeroProcesso <> Me.itemAnterior.NumeroProcesso OrElse item.Empresa <> Me.itemAnterior.Empresa OrElse item.Obra <> Me.itemAnterior.Obra Then
                     Me.itemAnterior = item
                     Me.valorLiquidoProcessoBanco = oGerProcPag.ConsultarValorTotalProcesso(item.Empresa, item.Obra, item.NumeroProcesso, 1)
                 End If
