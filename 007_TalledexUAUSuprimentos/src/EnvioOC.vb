@@ -90,7 +90,7 @@ Public Class EnvioOC
                                 SELECT Cod_comp, Descr_comp
                                 FROM  Composicoes) AS InsumosGeral
                     ON  ItensOrdemCompra.CodInsumo_Ioc = InsumosGeral.Cod_Ins
-                    left join (SELECT TOP 1 igcb.CodIns_InsBarra, igcb.CodigoBarra_InsBarra 
+                    left join (SELECT igcb.CodIns_InsBarra, igcb.CodigoBarra_InsBarra 
 				                    FROM InsGeralCodigoBarra AS igcb
                                     ) igcb	 
                     on igcb.CodIns_InsBarra = InsumosGeral.Cod_ins
@@ -104,7 +104,7 @@ Public Class EnvioOC
 				                     AND ItensCotacao.CondPag_item = itenssimuladosconf.Condicao_Simc
 				                    WHERE Empresa_item = {0}
 				                     AND CodIns_item = ItensOrdemCompra.CodInsumo_Ioc
-				                     AND NumCot_item = ItensÒrdemCompra.Cotacao_Ioc
+				                     AND NumCot_item = ItensOrdemCompra.Cotacao_Ioc
 				                     AND ItensSimuladosConf.Obra_Simc = '{1}'
 			                    ) marcaCotacao
                     outer apply (
@@ -651,8 +651,8 @@ Public Class EnvioOC
     Private Function EnviarOC(ByVal empresa As Short, ByVal obra As String, ByVal ordemCompra As Integer, ByVal caminho As String) As ResultadoExecucao
         Dim resultadoEnvio As New ResultadoExecucao
         Dim clienteHttp As New HttpClient
-        Dim respostaHttp As HttpResponseMessage
-        Dim requestMessage As HttpRequestMessage
+        Dim respostaHttp As HttpResponseMessage = Nothing
+        Dim requestMessage As HttpRequestMessage = Nothing
         Dim respostaJson As String
         Dim cs As New ConvertString
         Dim retornoApi As Retorno
@@ -701,10 +701,14 @@ Public Class EnvioOC
             End If
 
         Catch ex As Exception
-            ' A failure writing the local copy also ends up here. The order is then reported as
-            ' not sent and its status stays 0, even though the service accepted it.
-            resultadoEnvio.Sucesso = False
-            resultadoEnvio.Mensagem = $"Não foi possível conectar à URL: "
+            ' A failure writing the local copy also ends up here. The order then keeps the success
+            ' already confirmed by the service, so it is not sent again.
+            resultadoEnvio.Sucesso = respostaHttp IsNot Nothing AndAlso resultadoEnvio.Sucesso
+            resultadoEnvio.Mensagem = If(resultadoEnvio.Sucesso, ex.Message, $"Não foi possível conectar à URL: {Me.Rota}. {ex.Message}")
+        Finally
+            respostaHttp?.Dispose()
+            requestMessage?.Dispose()
+            clienteHttp.Dispose()
         End Try
 
         Return resultadoEnvio
