@@ -59,6 +59,7 @@ Partial Public Class ExclusaoDevolucaoMaterial
                 ' deletion.
                 If resultado.Sucesso Then
                     resultado.Mensagem = "Exclusão de desconto ou acréscimo que não tenha CAP, só é permitida em mês contábil fechado, para processos não provisionados."
+                    resultado.Sucesso = False
                     Return resultado
                 Else
                     ' Only provisioned instalments (ProvParc_Proc = 1) are checked against the
@@ -110,13 +111,16 @@ Partial Public Class ExclusaoDevolucaoMaterial
             ' month for the work.
             If gerFechamentoMes.PossuiMesObraFechado Then
 
-                AtualizarDadosEstornoPlanejamento(empresa,
+                resultado = AtualizarDadosEstornoPlanejamento(empresa,
                                                   obra,
                                                   processo,
                                                   parcela,
                                                   numeroDesconto,
                                                   valorDesconto,
                                                   usuario)
+                If Not resultado.Sucesso Then
+                    Return resultado
+                End If
 
 
             End If
@@ -144,8 +148,8 @@ Partial Public Class ExclusaoDevolucaoMaterial
     End Function
 
     ''' <summary>
-    ''' Acts only when a closed month exists for the process's SI. Otherwise the new, untouched
-    ''' result is returned.
+    ''' Acts only when a closed month exists for the process's SI. Otherwise a successful result
+    ''' with no message is returned.
     ''' </summary>
     Public Function AtualizarDadosEstornoPlanejamento(empresa As Short,
                                                  obra As String,
@@ -155,7 +159,7 @@ Partial Public Class ExclusaoDevolucaoMaterial
                                                  valorAcresDesc As Double,
                                                  usuario As String) As ResultadoExecucao
 
-        Dim resultado As New ResultadoExecucao
+        Dim resultado As New ResultadoExecucao With {.Sucesso = True}
         Dim gerPlanejamento As New GerPlanejamento
         Dim gerVolta As New GerVolta
         Dim gerPlanejamentoObra As New GerPlanejamentoObra
@@ -418,7 +422,10 @@ Partial Public Class ExclusaoDevolucaoMaterial
 
             ' Every stock exit is reverted before the return itself is deleted.
             While Not saida.DefaultView.EOF
-                Call Me.VoltaRequisicaoGeral(saida.GetInfoData(), usuario)
+                resultado = Me.VoltaRequisicaoGeral(saida.GetInfoData(), usuario)
+                If Not resultado.Sucesso Then
+                    Return resultado
+                End If
                 saida.DefaultView.MoveNext()
             End While
 
