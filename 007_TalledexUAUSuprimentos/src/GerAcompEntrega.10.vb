@@ -203,14 +203,21 @@ Partial Public Class GerAcompEntrega
         End Try
     End Function
 
+    Private Shared ReadOnly objLockFuncaoChaves As New Object()
+
     Public Function RetornarItensAcompanhar(chavesProcessos As String) As Repositorio.Itens_Proc
         Dim objItensProc As New Repositorio.Itens_Proc()
         Dim objGerAcompEntrega = New GerAcompEntrega()
 
         Try
-            CriarFuncaoRetornoChavesDeProcessos()
-            objItensProc.loadDefaultView(MontarConsultaItensAcompanhar(chavesProcessos))
-            EliminarFuncaoRetornoChavesDeProcessos()
+            SyncLock objLockFuncaoChaves
+                Try
+                    CriarFuncaoRetornoChavesDeProcessos()
+                    objItensProc.loadDefaultView(MontarConsultaItensAcompanhar(chavesProcessos))
+                Finally
+                    EliminarFuncaoRetornoChavesDeProcessos()
+                End Try
+            End SyncLock
             Return objItensProc
         Catch err As Exception
             Throw
