@@ -167,7 +167,7 @@ Partial Public Class GerAcompEntrega
 
                 ' Share of the total left after the direct commission. Example: 250 × 4 − 100 =
                 ' 900, and 900 / 1000 = 0.9.
-                itemVend.PorcentItem_itv = ((itemVend.PrecoProc_Itv * itemVend.Qtde_Itv) - itemVend.ValComissaoDir_Itv) / valorTotalGeral
+                itemVend.PorcentItem_itv = If(valorTotalGeral <> 0, ((itemVend.PrecoProc_Itv * itemVend.Qtde_Itv) - itemVend.ValComissaoDir_Itv) / valorTotalGeral, 0)
                 itemVend.Alter(itemVend.GetInfoData)
 
                 vendasLogParc = objGerVenda.ConsultarVendasLogParcPorVenda(rsVendasParcial("Empresa_vpv").Value, rsVendasParcial("ObraVen_vpv").Value, rsVendasParcial("Venda_vpv").Value)
