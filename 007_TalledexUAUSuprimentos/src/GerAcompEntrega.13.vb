@@ -143,6 +143,9 @@ Partial Public Class GerAcompEntrega
                           "WHERE Conf_Proc <> " & IIf(Not antecipado, " ''", " 'DVQ'")), codEmpresa, Replace(codObra, "'", "''"), numOrdemCompra)
 
         daoDadosProc.loadDefaultView(sql.ToString)
+        If Not antecipado AndAlso daoDadosProc.RowCount > 0 Then
+          resultado.Mensagem += "Existe(m) processo(s) da ordem de compra que est(á)ão com confirmação D, V ou Q, com isso, não é possível acompanhar quantidade maior ou receber o(s) item(ns) com preço(s) diferente(s) do solicitado na ordem de compra!" & vbCrLf & vbCrLf
+        End If
         If antecipado Then
           ' Zero rows also occurs when the order has no installments or payments at all, so this
           ' case gets the same message as "all DVQ".
