@@ -178,9 +178,9 @@ Partial Public Class GerAcompEntrega
             If adContSiMed.RowCount > 0 Then
 
                 While Not adContSiMed.DefaultView.EOF
-                    ' A code is appended only when its text is not already found in the list built
+                    ' A code is appended only when it is not already an entry of the list built
                     ' so far.
-                    If Not medicoes.Contains(CStr(adContSiMed.GetColumn("CodMed_AdMed"))) Then
+                    If Not (", " & medicoes & ", ").Contains(", " & CStr(adContSiMed.GetColumn("CodMed_AdMed")) & ", ") Then
                         medicoes = If(medicoes <> String.Empty, medicoes & ", ", "") & adContSiMed.GetColumn("CodMed_AdMed")
                     End If
 
