@@ -403,7 +403,7 @@ Partial Public Class GerAcompEntrega
                                 Parc_Proc.BanContParc_Proc,
                                 Parc_Proc.Conta_Proc,
                                 Dados_Proc.TipoDoc_Proc,
-                                CASE Parc_Proc.TipoChq_Proc
+                                CASE COALESCE(Parc_Proc.TipoChq_Proc, '')
                                     WHEN '' THEN trib.TipoEmissao_tri
                                     WHEN NULL THEN trib.TipoEmissao_tri
                                     ELSE Parc_Proc.TipoChq_Proc
@@ -453,7 +453,7 @@ Partial Public Class GerAcompEntrega
 
                 ' Non-advance installments are always kept. An advance installment is kept
                 ' only when its fiscal document value is above zero.
-                If Not row("Adiantamento_ProcPar") OrElse
+                If IsDBNull(row("Adiantamento_ProcPar")) OrElse Not row("Adiantamento_ProcPar") OrElse
                     (CBool(row("Adiantamento_ProcPar")) AndAlso row("VlDocFisc_Proc") > 0) Then
 
                     parcelaDto = New ParcelasProcessoDTO
