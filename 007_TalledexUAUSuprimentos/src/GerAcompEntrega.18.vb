@@ -352,7 +352,7 @@ Partial Public Class GerAcompEntrega
         End Try
     End Function
     ''' <summary>
-    ''' Checks service hours for one asset of the process and input. No assets found means success.
+    ''' Checks service hours for each asset of the process and input. No assets found means success.
     ''' </summary>
     Public Function VerificarExisteHorasServicoPorPatrimonio(codEmpresa As String, codObra As String, codProcesso As String, codInsumo As String) As ResultadoExecucao
         Dim res As New ResultadoExecucao
@@ -361,25 +361,31 @@ Partial Public Class GerAcompEntrega
 
         Try
             res.Sucesso = True
-            ' The filter below uses the Num_Pat of the current row of pat only.
+            ' The filter below uses the Num_Pat of each row of pat in turn.
             pat = ConsultarPatrimonio(CShort(codEmpresa), codObra, CInt(codProcesso), codInsumo)
 
             If pat.RowCount = 0 Then Return res
 
-            With patHorasServ
-                ' Only whether a row exists matters, so no real column is loaded.
-                .Query.AddResultExpression("NULL")
+            While Not pat.DefaultView.EOF
+                patHorasServ = New PatrimonioHorasServ
+                With patHorasServ
+                    ' Only whether a row exists matters, so no real column is loaded.
+                    .Query.AddResultExpression("NULL")
 
-                ' Hours are filtered by asset number only, with no company or site condition.
-                .Where.NumPat_phs.Value = pat.Num_Pat
+                    ' Hours are filtered by asset number only, with no company or site condition.
+                    .Where.NumPat_phs.Value = pat.Num_Pat
 
-                .Query.Load("AND")
-            End With
+                    .Query.Load("AND")
+                End With
 
-            If patHorasServ.RowCount > 0 Then
-                res.Sucesso = False
-                res.Mensagem = "Existe(m) hora(s) de serviço(s) registrada(s) para o patrimônio: " & pat.Num_Pat
-            End If
+                If patHorasServ.RowCount > 0 Then
+                    res.Sucesso = False
+                    res.Mensagem = "Existe(m) hora(s) de serviço(s) registrada(s) para o patrimônio: " & pat.Num_Pat
+                    Return res
+                End If
+
+                pat.MoveNext()
+            End While
 
             Return res
         Catch ex As Exception
@@ -400,18 +406,24 @@ Partial Public Class GerAcompEntrega
 
             If pat.RowCount = 0 Then Return res
 
-            With patManut
-                .Query.AddResultExpression("NULL")
+            While Not pat.DefaultView.EOF
+                patManut = New Manutencao
+                With patManut
+                    .Query.AddResultExpression("NULL")
 
-                .Where.NumPat_Mnt.Value = pat.Num_Pat
+                    .Where.NumPat_Mnt.Value = pat.Num_Pat
 
-                .Query.Load("AND")
-            End With
+                    .Query.Load("AND")
+                End With
 
-            If patManut.RowCount > 0 Then
-                res.Sucesso = False
-                res.Mensagem = "Existe(m) registro(s) de manutenção para o patrimônio: " & pat.Num_Pat
-            End If
+                If patManut.RowCount > 0 Then
+                    res.Sucesso = False
+                    res.Mensagem = "Existe(m) registro(s) de manutenção para o patrimônio: " & pat.Num_Pat
+                    Return res
+                End If
+
+                pat.MoveNext()
+            End While
 
             Return res
         Catch ex As Exception
@@ -432,18 +444,24 @@ Partial Public Class GerAcompEntrega
 
             If pat.RowCount = 0 Then Return res
 
-            With patDepAno
-                .Query.AddResultExpression("NULL")
+            While Not pat.DefaultView.EOF
+                patDepAno = New DepreciacaoAno
+                With patDepAno
+                    .Query.AddResultExpression("NULL")
 
-                .Where.NumPat_DepAno.Value = pat.Num_Pat
+                    .Where.NumPat_DepAno.Value = pat.Num_Pat
 
-                .Query.Load("AND")
-            End With
+                    .Query.Load("AND")
+                End With
 
-            If patDepAno.RowCount > 0 Then
-                res.Sucesso = False
-                res.Mensagem = "Existe(m) registro(s) de depreciação para o patrimônio: " & pat.Num_Pat
-            End If
+                If patDepAno.RowCount > 0 Then
+                    res.Sucesso = False
+                    res.Mensagem = "Existe(m) registro(s) de depreciação para o patrimônio: " & pat.Num_Pat
+                    Return res
+                End If
+
+                pat.MoveNext()
+            End While
 
             Return res
         Catch ex As Exception
