@@ -204,7 +204,7 @@ Partial Public Class GerAcompEntrega
 
                 If valor > 0 Then
 
-                    resultado.AddMensagem(gerDesembolso.VerificarDesembolsoObra(codEmpresa, codObra, parcNovo.mes_Proc, parcNovo.valor_Proc, 0).Mensagem)
+                    resultado.AddMensagem(gerDesembolso.VerificarDesembolsoObra(codEmpresa, codObra, parcNovo.mes_Proc, valor, 0).Mensagem)
                 End If
 
             Next
@@ -338,7 +338,7 @@ Partial Public Class GerAcompEntrega
             End If
 
             'Caso seja obra própria os patrimônios gerados ficarão disponíveis, ou seja, status = 1
-            resultado.Sucesso = AtualizarStatusPatrimonio(item.Empresa_item, item.ObraProc_Item, item.NumProc_Item, 1, item.CodInsProc_Item, precoNovo)
+            resultado.Sucesso = AtualizarStatusPatrimonio(item.Empresa_item, item.ObraProc_Item, item.NumProc_Item, 1, item.CodInsProc_Item, precoNovo) And (qtdeAcompanhada >= item.QtdeProc_Item OrElse resultado.Sucesso)
 
             ' A depreciation record is written only for assets that carry a depreciation code.
             If listaPatrimonio.Count > 0 Then
