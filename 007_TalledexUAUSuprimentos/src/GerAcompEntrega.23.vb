@@ -31,7 +31,7 @@ Partial Public Class GerAcompEntrega
         Try
             With instanciaInsumos
                 .Query.AddResultColumn("COALESCE(Crite_ins, '')", "Crite_ins")
-                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "codInsumo_ins", Data.SqlDbType.Bit, WhereParameter.Operand.IGUAL, insumo)
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "codInsumo_ins", Data.SqlDbType.VarChar, WhereParameter.Operand.IGUAL, insumo)
                 .Query.Load()
             End With
 
@@ -558,7 +558,9 @@ Partial Public Class GerAcompEntrega
 
             ' The file is decoded as UTF-8 whatever the encoding its XML declaration states.
             arquivo = New System.IO.StreamReader(CaminhoArquivo, System.Text.Encoding.UTF8)
-            Return arquivo.ReadToEnd.ToString
+            Using arquivo
+                Return arquivo.ReadToEnd.ToString
+            End Using
 
         Catch ex As Exception
             Throw
