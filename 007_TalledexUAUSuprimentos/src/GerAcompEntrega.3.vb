@@ -49,11 +49,11 @@ Partial Public Class GerAcompEntrega
 
             cbDB = preEntrega.GetColumn("CodigoBarra_pae")
             maskedTextProvider.Set(cbDB.ToString())
-            cbDB = maskedTextProvider.ToString()
+            cbDB = If(maskedTextProvider.AssignedEditPositionCount = 0, "", maskedTextProvider.ToString())
 
             cbDigitado = preEntrega.GetColumn("CodigoBarraFrete_pae")
             maskedTextProvider.Set(cbDigitado.ToString())
-            cbDigitado = maskedTextProvider.ToString()
+            cbDigitado = If(maskedTextProvider.AssignedEditPositionCount = 0, "", maskedTextProvider.ToString())
 
             'Se sim, irá verificar se os dados da pré estrada foram integralmente confirmados.
             '1- chave da nfe
