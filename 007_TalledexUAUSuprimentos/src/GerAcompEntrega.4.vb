@@ -145,8 +145,8 @@ Partial Public Class GerAcompEntrega
                 & "                And pv.NumProcVinc_PrVinc = TabProcesso.Num_Proc {0}" _
                 & "                And cp.Status_pag = 1) As ProcPai) AS ProcPai {0}", Environment.NewLine)
 
-            ' The INNER JOINs to DadosProcParam and Pessoas drop any process that has no parameter
-            ' row or no matching supplier. Notfisc_Proc is grouped per process, so TemNota is 1 or
+            ' The INNER JOIN to DadosProcParam drops any process that has no parameter row, while a
+            ' process with no matching supplier is kept. Notfisc_Proc is grouped per process, so TemNota is 1 or
             ' NULL and never multiplies rows. For the delivery date, only the history row with the
             ' highest Num_HDt is kept, which is NULL when there is none. DiasParaEntrega is
             ' therefore negative once that date has passed.
@@ -161,7 +161,7 @@ Partial Public Class GerAcompEntrega
                 & "  ON Notfisc_Proc.Empresa_Proc = TabProcesso.Empresa_Proc {0}" _
                 & " And Notfisc_Proc.Obra_Proc = TabProcesso.Obra_Proc {0}" _
                 & " And Notfisc_Proc.Num_Proc = TabProcesso.Num_Proc{0}" _
-                & " INNER JOIN Pessoas On  TabProcesso.CodForn_Proc = Pessoas.cod_pes {0}" _
+                & " LEFT JOIN Pessoas On  TabProcesso.CodForn_Proc = Pessoas.cod_pes {0}" _
                 & " OUTER APPLY(SELECT DataEntrega_HDt FROM ( {0}" _
                 & "				    SELECT  DataEntrega_HDt As DataEntrega_HDt, HistoricoDtEntrega.Num_HDt, MAX(HistoricoDtEntrega.Num_HDt) OVER() MaxNum_HDt {0}" _
                 & "				    FROM HistoricoDtEntrega  {0}" _
