@@ -73,7 +73,7 @@ Partial Public Class GerAcompEntrega
                              "                And ContasPagas.NumProc_Pag = TabProcesso.Num_Proc) P) Parc_proc {0}", Environment.NewLine)
 
             ' Invoices are grouped per process before the join, so several invoices do not
-            ' repeat the row. TemNota is 1 or NULL, never 0. The INNER JOIN on Pessoas drops
+            ' repeat the row. TemNota is 1 or NULL, never 0. The LEFT JOIN on Pessoas keeps
             ' processes whose supplier code has no person row. The delivery date comes from
             ' the history row with the highest Num_HDt for this order and process, which is
             ' not necessarily the latest date. With no history the date is NULL, and rows
@@ -90,7 +90,7 @@ Partial Public Class GerAcompEntrega
                              "  ON Notfisc_Proc.Empresa_Proc = TabProcesso.Empresa_Proc {0}" &
                              " AND Notfisc_Proc.Obra_Proc = TabProcesso.Obra_Proc {0}" &
                              " AND Notfisc_Proc.Num_Proc = TabProcesso.Num_Proc{0}" &
-                             " INNER JOIN Pessoas On  TabProcesso.CodForn_Proc = Pessoas.cod_pes {0}" &
+                             " LEFT JOIN Pessoas On  TabProcesso.CodForn_Proc = Pessoas.cod_pes {0}" &
                              " OUTER APPLY(SELECT DataEntrega_HDt FROM ( {0}" &
                              "				    SELECT  DataEntrega_HDt As DataEntrega_HDt, HistoricoDtEntrega.Num_HDt, MAX(HistoricoDtEntrega.Num_HDt) OVER() MaxNum_HDt {0}" &
                              "				    FROM HistoricoDtEntrega  {0}" &
@@ -283,7 +283,7 @@ Partial Public Class GerAcompEntrega
                              "  ON Notfisc_Proc.Empresa_Proc = TabProcesso.Empresa_Proc {0}" &
                              " AND Notfisc_Proc.Obra_Proc = TabProcesso.Obra_Proc {0}" &
                              " AND Notfisc_Proc.Num_Proc = TabProcesso.Num_Proc{0}" &
-                             " INNER JOIN Pessoas On  TabProcesso.CodForn_Proc = Pessoas.cod_pes {0}" &
+                             " LEFT JOIN Pessoas On  TabProcesso.CodForn_Proc = Pessoas.cod_pes {0}" &
                              " OUTER APPLY(SELECT DataEntrega_HDt FROM ( {0}" &
                              "				    SELECT  DataEntrega_HDt As DataEntrega_HDt, HistoricoDtEntrega.Num_HDt, MAX(HistoricoDtEntrega.Num_HDt) OVER() MaxNum_HDt {0}" &
                              "				    FROM HistoricoDtEntrega  {0}" &
@@ -383,8 +383,7 @@ Partial Public Class GerAcompEntrega
     ''' Example: "'1|OB01|25', N'1|OB01|30'" passes, while "'1|OB01|25' x" throws at the x.
     ''' </summary>
     Private Shared Function ValidarListaLiterais(lista As String) As String
-        ' Nothing is scanned as an empty string, so no exception is raised and Nothing is
-        ' returned.
+        ' Nothing is scanned as an empty string, so it is rejected like an empty list.
         Dim n As Integer = If(lista Is Nothing, 0, lista.Length)
         Dim i As Integer = 0
         Dim esperaValor As Boolean = True
@@ -428,6 +427,7 @@ Partial Public Class GerAcompEntrega
                 Throw New ArgumentException("Lista de processos inválida.", "processosCot")
             End If
         Loop
+        If esperaValor Then Throw New ArgumentException("Lista de processos inválida.", "processosCot")
         Return lista
     End Function
 
