@@ -40,8 +40,8 @@ Partial Public Class GerAcompEntrega
 													LEFT OUTER JOIN Cap
 													  ON CapInsProc_Item = Codigo_cger 
 													LEFT JOIN (SELECT Empresa_ent, NumProc_ent, Ins_ent,
-																	  Obra_ent, SUM(Itens_Proc.QtdeProc_Item - Qtde_ent) AS SaldoEst,
-																	  SUM(ROUND((Itens_Proc.QtdeProc_Item * ValUnitProc_Item) -(Qtde_ent * ValUnitProc_Item),2)) AS TotalEst
+																	  Obra_ent, MAX(Itens_Proc.QtdeProc_Item) - SUM(Qtde_ent) AS SaldoEst,
+																	  ROUND(MAX(Itens_Proc.QtdeProc_Item * ValUnitProc_Item) - SUM(Qtde_ent * ValUnitProc_Item),2) AS TotalEst
 																 FROM Entrada 
 																INNER JOIN Itens_Proc
 																   ON Empresa_ent = Empresa_item
