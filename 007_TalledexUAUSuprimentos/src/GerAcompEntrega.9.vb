@@ -127,16 +127,16 @@ Partial Public Class GerAcompEntrega
 
                 ' Example: deliveries of 4 (latest) and 6, cancelling 7, add 4 to the first row's
                 ' cancelled quantity and the remaining 3 to the second.
-                If historicos.Qtde_Hen >= quantidade Or quantidade <= 0 Then
+                If historicos.Qtde_Hen - historicoInfo.QtdeCancelada_Hen >= quantidade Or quantidade <= 0 Then
                     historicoInfo.QtdeCancelada_Hen = historicoInfo.QtdeCancelada_Hen + quantidade
                     gerenciadorEstoque.GravarHistoricoEntrega(historicoInfo)
                     Return True
                 Else
-                    ' The whole delivered quantity of the row is added, whatever was already
-                    ' cancelled on it.
-                    historicoInfo.QtdeCancelada_Hen = historicoInfo.QtdeCancelada_Hen + historicos.Qtde_Hen
+                    ' Only the part of the row not yet cancelled is added, which fills the row
+                    ' up to its delivered quantity.
+                    quantidade = quantidade - (historicos.Qtde_Hen - historicoInfo.QtdeCancelada_Hen)
+                    historicoInfo.QtdeCancelada_Hen = historicos.Qtde_Hen
                     gerenciadorEstoque.GravarHistoricoEntrega(historicoInfo)
-                    quantidade = quantidade - historicos.Qtde_Hen
                 End If
 
                 historicos.DefaultView.MoveNext()
