@@ -103,10 +103,9 @@ Public Class GerAcordoCorporativo
                 Dim comentario As String
 
 
-                ' Freight type 2 is neither 0 (CIF) nor 1 (FOB), the codes the import template
-                ' documents. When no row has it, the lookup falls back to agreement and item
-                ' alone.
-                acordoCorpInsumosConsulta = ConsultarInsumoAcordoCorporativoPorCodInsumo(item.NumAc_aci, item.CodIns_aci, 2)
+                ' The lookup uses the pending item's own freight type, so the row of that freight
+                ' variant is the one compared and written.
+                acordoCorpInsumosConsulta = ConsultarInsumoAcordoCorporativoPorCodInsumo(item.NumAc_aci, item.CodIns_aci, item.TipoFrete_aci)
                 If acordoCorpInsumosConsulta.RowCount > 0 Then
 
                     acordoCorpInsumosInfo = acordoCorpInsumosConsulta.GetInfoData()
@@ -1266,6 +1265,7 @@ String.Format("SELECT Cod_ins
                 resultado.Sucesso = False
                 resultado.AddMensagem($"Lista de preço referência: {numeroLista}")
                 resultado.AddMensagem("A lista não contém itens aptos para a geração do acordo corporativo. Verifique se os itens estão com quantidade ou preço zerados.")
+                tran.RollbackTransaction()
                 Return resultado
             End If
 
@@ -1788,7 +1788,7 @@ String.Format("SELECT Cod_ins
                 ufDoAcordo = acordoCorpo.GetColumn("UFEntrega_ac")
                 ' The UF list is restricted to the agreement's delivery UF.
                 If _listaCompInsEmAcordoCorporativoUF.Count = 0 Then MontarListaCompInsEmAcordoCorporativoUF(ufDoAcordo)
-                If _listaCompInsEmAcordoCorporativo.Count = 0 Then MontarListaCompInsEmAcordoCorporativo(numAcordo)
+                If _listaCompInsEmAcordoCorporativo.Count = 0 Then MontarListaCompInsEmAcordoCorporativo()
 
                 executarComandos = True
 
@@ -1813,10 +1813,10 @@ String.Format("SELECT Cod_ins
                                 GravarHistoricoDeAlteracaoUsoEmAcordoCorporativo(item.compIns, ufDoAcordo, emAcordo, item.tipo, False, strOrigem)
                             End If
                         Case EnumAcoesAcordoCorporativo.Excluir
-                            ' On deletion, the UF row is removed only if no other loaded agreement
-                            ' has the item and the row's flag is 2. Flags 0 and 1 are left
+                            ' On deletion, the UF row is removed only if no other agreement for the
+                            ' same UF has the item and the row's flag is 2. Flags 0 and 1 are left
                             ' untouched.
-                            If _listaCompInsEmAcordoCorporativo.FindIndex(Function(x) UCase(x.compIns) = UCase(item.compIns) AndAlso x.numAcordoCorporativo <> numAcordo AndAlso x.tipo = item.tipo) = -1 Then
+                            If _listaCompInsEmAcordoCorporativo.FindIndex(Function(x) UCase(x.compIns) = UCase(item.compIns) AndAlso x.numAcordoCorporativo <> numAcordo AndAlso x.tipo = item.tipo AndAlso UCase(x.UFDoAcordo) = UCase(ufDoAcordo)) = -1 Then
                                 If index > -1 Then
                                     If _listaCompInsEmAcordoCorporativoUF(index).emAcordo = 2 Then _comandosSQL.AdicionarComando(MontarDeleteAcordoCorporativoUF(UCase(item.compIns), ufDoAcordo, item.tipo))
                                 End If
@@ -1964,21 +1964,19 @@ String.Format("SELECT Cod_ins
 
         Try
             If _listaCompInsEmAcordoCorporativoUF.Count = 0 Then MontarListaCompInsEmAcordoCorporativoUF(UF)
-            ' History is written only for an item/UF row present in the cached list, whose flag is
-            ' the previous value shown.
+            ' When the item/UF row is in the cached list, its flag is the previous value shown.
+            ' Otherwise the previous value is shown as Vazio.
             Dim index As Integer = _listaCompInsEmAcordoCorporativoUF.FindIndex(Function(x) x.compIns = codigo AndAlso x.UF = UF AndAlso x.tipo = tipo)
-            If index >= 0 Then
                 textoComentario = $"Identificar controle de {If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "insumo", "serviço")} por acordo corporativo" & vbCrLf
                 textoComentario &= $"UF: {UF}" & vbCrLf
                 ' Flag labels: 1 Sim, 0 Não and any other value 2 Acordos.
-                textoComentario &= "Valor anterior: " & If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 1, "1 - Sim", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 0, "0 - Não", "2 - Acordos")) & vbCrLf
+                textoComentario &= "Valor anterior: " & If(index < 0, "Vazio", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 1, "1 - Sim", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 0, "0 - Não", "2 - Acordos"))) & vbCrLf
                 textoComentario &= "Valor atual: " & If(valorAtualizado = 1, "1 - Sim", If(valorAtualizado = 0, "0 - Não", "2 - Acordos")) & vbCrLf
                 textoComentario &= $"Origem: {strOrigem}" & vbCrLf
                 ' The comment key is "Insumo " or "CompGeral " followed by the code, depending on
                 ' the item type.
                 _comandosSQL.AdicionarComando(gerenciadorAnexo.GerarSqlInserirComentario(UAUInfra.ContextoSeguranca.UsuarioUAU, 0, GerAnexo.TipoComentario.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", textoComentario))
                 _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", "", GerAnexo.TipoAtualizacaoAnexo.Adiciona, False))
-            End If
             ' When blnExecutarComando is False, the comment commands stay queued in _comandosSQL
             ' for a later ExecutarComandos.
             If blnExecutarComando Then _comandosSQL.ExecutarComandos("GravarHistoricoDeAlteracaoUsoEmAcordoCorporativo", True)
@@ -2334,11 +2332,11 @@ String.Format("SELECT Cod_ins
 
                         Case EnumTipoValorImpostoAlterado.ValorIPI
 
-                            ' A value larger than the price is ignored, and the item keeps the
+                            ' A value not smaller than the price is ignored, and the item keeps the
                             ' values it had on entry. The percentage is then derived against the
                             ' base without IPI, not the gross price. Example: price 110 with IPI
                             ' 10 gives 10 / 100 = 10%.
-                            If Dbl(valorIPI) <= Dbl(precoItem) Then
+                            If Dbl(valorIPI) < Dbl(precoItem) Then
 
                                 valorSemIPI = Dbl(precoItem) - Dbl(valorIPI)
                                 insumosAcordoInfo.PorcIPI_aci = (Dbl(valorIPI) / Dbl(valorSemIPI)) * 100
