@@ -138,8 +138,8 @@ Partial Public Class GerVenda
         ' picked up by both branches is summed only once in the outer totals.
         strSql.AppendLine(" UNION ")
 
-        ' The variable now holds the list for the second branch. It needs at least one quoted
-        ' type for the IN clause.
+        ' The variable now holds the list for the second branch. An empty list becomes NULL here
+        ' too, which matches no row.
         tiposParcelas = BuscarTiposDeParcelasRecebidasConfiguradas(empresa, obra)
         strSql.AppendLine("SELECT DISTINCT Consulta.Empresa_rec, Consulta.Obra_Rec, ")
         strSql.AppendLine("			    Consulta.NumVend_Rec, Consulta.Tipo_Rec, ")
@@ -231,7 +231,7 @@ Partial Public Class GerVenda
         strSql.AppendLine(String.Format("WHERE Empresa_rec = {0} ", empresa))
         strSql.AppendLine(String.Format("AND Obra_Rec = '{0}' ", obra?.Replace("'", "''")))
         strSql.AppendLine(String.Format("AND NumVend_Rec = {0} ", venda))
-        strSql.AppendLine(String.Format("AND Tipo_rec IN ({0}) ", tiposParcelas))
+        strSql.AppendLine(String.Format("AND Tipo_rec IN ({0}) ", If(String.IsNullOrEmpty(tiposParcelas), "NULL", tiposParcelas)))
         strSql.AppendLine(String.Format("AND MONTH(DtCalReaj_Rec) = ({0}) ", Month(dtmMes)))
         strSql.AppendLine(String.Format("AND YEAR(DtCalReaj_Rec) = ({0}) ", Year(dtmMes)))
         strSql.AppendLine(") AS Consulta")
