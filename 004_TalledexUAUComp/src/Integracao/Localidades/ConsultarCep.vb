@@ -72,9 +72,8 @@ Namespace Integracao.Localidades
 
 				ConsultarDadosIbge()
 
-				' This returns the shared cache, which also holds the municipalities of every
-				' other UF loaded in the process.
-				Return MunicipiosIBGE
+				' Only this UF's municipalities are taken from the shared cache, each one once.
+				Return MunicipiosIBGE.Where(Function(i) i.microrregiao.mesorregiao.UF.id.Trim() = estadosIBGE(siglaEstadoValue).ToString()).GroupBy(Function(i) i.id).Select(Function(g) g.First()).ToList()
 
 			Catch ex As Exception
 				Throw
@@ -115,6 +114,10 @@ Namespace Integracao.Localidades
 						isCepValido = False
 
 					End If
+
+				Else
+
+					isCepValido = False
 
 				End If
 
@@ -440,7 +443,7 @@ Namespace Integracao.Localidades
 
 				' A match needs the UF code compared as text and the city name equal after
 				' trimming and lower-casing. Accents must match exactly.
-				Dim municipioEncontrado = MunicipiosIBGE.Where(Function(i) i.microrregiao.mesorregiao.UF.id.Trim() = estadosIBGE(siglaEstado.ToUpper()).ToString().Trim() AndAlso i.nome.ToLower().Trim() = Cidade.ToLower().Trim()).FirstOrDefault
+				Dim municipioEncontrado = MunicipiosIBGE.Where(Function(i) i.microrregiao.mesorregiao.UF.id.Trim() = estadosIBGE(siglaEstado.ToUpper()).ToString().Trim() AndAlso i.nome.ToLower().Trim() = If(enderecoCorreiosErp?.cidade, "").ToLower().Trim()).FirstOrDefault
 
 				Return municipioEncontrado
 
