@@ -407,7 +407,7 @@ Public Class DtoAprovacao
 
             cfgEmp = gerConfUau.ConsultarConfigEmpresaPorChave(codigoEmpresa, 0, "WAprovacaoPedidoExtrapolado", 0)
             ' Only a value above zero enables the feature; a missing setting ends in False.
-            If cfgEmp.RowCount > 0 Then Return (cfgEmp.Valor_cfg > 0)
+            If cfgEmp.RowCount > 0 Then Return (MetodosGerais.Dbl(cfgEmp.Valor_cfg) > 0)
 
             Return False
         Catch ex As Exception
