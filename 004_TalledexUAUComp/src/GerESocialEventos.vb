@@ -1560,8 +1560,8 @@ Public Class GerESocialEventos
                 Return valor
             Else
                 CasaDecimal = CasaDecimal.ToString.Substring(0, casaDecimais)
-                valorAux = String.Format("{0},{1}", Math.Truncate(valor), CasaDecimal)
-                Return Convert.ToDecimal(valorAux)
+                valorAux = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}.{1}", Math.Truncate(valor), CasaDecimal)
+                Return Convert.ToDecimal(valorAux, System.Globalization.CultureInfo.InvariantCulture)
             End If
         End If
     End Function
