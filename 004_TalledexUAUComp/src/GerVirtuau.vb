@@ -20,8 +20,8 @@ Public Class GerVirtuau
             Dim requisicao As New WebPostRequest(targetUrl, Nothing, cookieJar)
 
             ' s carries the search term and c the form caption.
-            requisicao.AdicionarParametroParaRequisicao("s", termoPesquisa)
-            requisicao.AdicionarParametroParaRequisicao("c", captionForm)
+            requisicao.AdicionarParametroParaRequisicao("s", System.Web.HttpUtility.UrlEncode(termoPesquisa, System.Text.Encoding.Default))
+            requisicao.AdicionarParametroParaRequisicao("c", System.Web.HttpUtility.UrlEncode(captionForm, System.Text.Encoding.Default))
 
             Dim retorno As String = String.Empty
 
