@@ -32,7 +32,7 @@ Namespace Importacao
                 ' "1.5" and "15" yield the same digits.
                 NumeroConv = "0," & StrDup(Expoente - 1, "0") & num.ToString().Replace(",", "").Replace(".", "")
             Else
-                NumeroConv = CDec(NumeroExp)
+                NumeroConv = CDec(NumeroExp.Replace(".", ","))
             End If
 
             Return CDec(NumeroConv)
