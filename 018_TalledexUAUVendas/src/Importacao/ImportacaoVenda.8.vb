@@ -268,6 +268,7 @@ Partial Public Class ImportacaoVenda
             aplexcel.Quit()
             aplexcel = Nothing
         Catch ex As Exception
+            Try : aplexcel.Quit() : Catch : End Try
             Throw
         End Try
     End Sub
