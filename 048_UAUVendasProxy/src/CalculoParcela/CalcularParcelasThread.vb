@@ -227,9 +227,9 @@ Namespace CalculoParcela
             ' A blank database name uses the default UAUBulkApi connection. The table shape always
             ' comes from NomeTabelaDestino.
             If ControladorThreads.configuracaoParcelas.NomeBancoDeDados.Trim = "" Then
-                Return New Talledex.UAU.Comp.UAUBulkApi().GerarDatatablePorTabela(ControladorThreads.configuracaoParcelas.NomeTabelaDestino)
+                Return Talledex.UAU.Comp.UAUBulkApi.GetDataTableSchema(ControladorThreads.configuracaoParcelas.NomeTabelaDestino)
             Else
-                Return New Talledex.UAU.Comp.UAUBulkApi(ControladorThreads.configuracaoParcelas.NomeBancoDeDados).GerarDatatablePorTabela(ControladorThreads.configuracaoParcelas.NomeTabelaDestino)
+                Return Talledex.UAU.Comp.UAUBulkApi.GetDataTableSchema(ControladorThreads.configuracaoParcelas.NomeTabelaDestino, ControladorThreads.configuracaoParcelas.NomeBancoDeDados)
             End If
         End Function
 

@@ -352,7 +352,7 @@ Namespace EFDREINF.Servicos
 			}
 			Dim tiposDeCampos As PropertyInfo()
 
-			tabelaRendimentosExternos = bulk.GerarDatatablePorTabela("RendimentosExternosREINF")
+			tabelaRendimentosExternos = UAUBulkApi.GetDataTableSchema("RendimentosExternosREINF")
 
 			Try
 				primeiroInfo = infosRendimentosExternos.FirstOrDefault
