@@ -113,4 +113,18 @@ Public Class RequisicaoEstoqueTests
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The listing with no status filter and no other (what the app's call without a status sends) gives the requisitions
+    ''' of the companies and works asked for.
+    ''' </summary>
+    <Fact>
+    Public Sub ListagemSemFiltroDeStatusTrazAsRequisicoesDaObra()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (22915, 'Empresa 22915'); INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (22915, 'R2291', 'Obra 22915')")
+        Requisicao(22915, 0)
+
+        Dim lista = New RequisicaoEstoqueIntegration().ListarRequisicoesEstoques("22915|R2291", "", Nothing, Nothing, "", "", Nothing, False)
+
+        Assert.Equal({"22915 R2291 1"}, lista.Select(Function(r) $"{r.CodigoEmpresa} {r.CodigoObra} {r.NumeroRequisicao}"))
+    End Sub
 End Class

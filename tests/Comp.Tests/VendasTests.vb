@@ -260,4 +260,95 @@ Public Class VendasTests
         Assert.Equal(1, CInt(_banco.Consultar("SELECT Num_hst FROM HistStatusPerson WHERE Empresa_hst = 3108 AND NumProd_hst = 5 AND NumPer_hst = 7")))
         Assert.Equal(2, CInt(_banco.Consultar("SELECT UltStatus_hst FROM HistStatusPerson WHERE Empresa_hst = 3108 AND NumProd_hst = 5 AND NumPer_hst = 7")))
     End Sub
+
+    ''' <summary>
+    ''' Two histories of a sale calculated in one environment (048 AmbienteCalculoParcelas with the sale's history, as
+    ''' ExecutorCalcParcelaReceberRecebida calculates each row of the view) are corrected each by its own history's
+    ''' index plan: history 1 by I311A (100 to 110), history 2 by I311B (100 to 120), on 1000.
+    ''' </summary>
+    <Fact>
+    Public Sub CadaHistoricoDaVendaCorrigeComSeuPlanoDeIndices()
+        _banco.Executar("INSERT INTO Indices (Cod_idx, Descr_idx, Tipo_idx, AtInat_idx) VALUES ('I311A', 'Indice A', 1, 0), ('I311B', 'Indice B', 1, 0)")
+        _banco.Executar("INSERT INTO ValIdx (Idx_vi, Data_vi, Valor_vi) VALUES ('I311A', '2024-01-01', 100), ('I311A', '2024-06-01', 110), ('I311B', '2024-01-01', 100), ('I311B', '2024-06-01', 120)")
+        _banco.Executar("INSERT INTO PlanoIndexadorHist (Empresa_pidxh, ObraVen_pidxh, NumVen_pidxh, NumVhist_pidxh, IdxReaj_pidxh, Data_pidxh, GrupoIdx_pidxh) VALUES (3111, 'PH1', 1, 1, 'I311A', '2024-01-01', 0), (3111, 'PH1', 1, 2, 'I311B', '2024-01-01', 0)")
+        Dim historico = Function(numero As Integer) LinhaDeParcela(New Dictionary(Of String, Object) From {
+            {"Empresa_Ven", 3111}, {"Obra_Ven", "PH1"}, {"NumHistorico_ven", numero}, {"IdxReaj_Prc", "I311A"}, {"Tipo_idx", "1"},
+            {"DtIdxParc_Prc", #1/1/2024#}, {"DataBaseResiduo_Ven", #1/1/2024#}})
+
+        Using ambiente As New Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas()
+            Dim correcao = Function(linha As DataRow) ambiente.RetornaCalculoDaParcela(linha, #6/3/2024#, #6/3/2024#, False, False, False, UsaHistoricoVenda:=True).dblValCorrecao
+            Assert.Equal(100.0, correcao(historico(1)))
+            Assert.Equal(200.0, correcao(historico(2)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An instalment's interest under a yearly due type with an interval of 2 (048 AmbienteCalculoParcelas over 006
+    ''' RotinasCalcParcela): 21 % for the two years is 10 % a year, so one instalment of 1000 due a year after its interest
+    ''' date (Price, one instalment) takes 100 of interest.
+    ''' </summary>
+    <Fact>
+    Public Sub JurosAnuaisComIntervaloDeDoisAnosSaoATaxaDoBienio()
+        Dim linha = LinhaDeParcela(New Dictionary(Of String, Object) From {
+            {"Empresa_Ven", 3112}, {"Obra_Ven", "JB1"}, {"Cod_tv", "B"}, {"TipoInt_tv", "A"}, {"Interv_tv", 2}, {"JurosParc_Prc", 0.21}, {"AmortParc_Prc", 1},
+            {"Data_Prc", #6/3/2025#}, {"DtParc_Prc", #6/3/2025#}})
+
+        Using ambiente As New Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas()
+            Dim calculo = ambiente.RetornaCalculoDaParcela(linha, #6/3/2025#, #6/3/2025#, False, False, False)
+            Assert.Equal("1100 = 1000 + juros 100", $"{calculo.dblValorParcela} = {calculo.dblValPrincParcela} + juros {calculo.dblValJurosParcela}")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' One instalment row of the view the calculation reads (1000 due 3 June 2024, monthly, in R$, with no interest, fine
+    ''' or grace), with the values given in its place.
+    ''' </summary>
+    Private Shared Function LinhaDeParcela(ByVal valores As Dictionary(Of String, Object)) As DataRow
+        Dim colunas As New Dictionary(Of String, Object) From {
+            {"Empresa_Ven", 0}, {"Obra_Ven", ""}, {"Num_ven", 1}, {"Tipo_Prc", "P"}, {"IdxReaj_Prc", "R$"}, {"NumParc_prc", 1}, {"NumParcGer_prc", 1},
+            {"Cod_tv", "M"}, {"freq_tv", 1}, {"TipoInt_tv", "M"}, {"Interv_tv", 1}, {"dia_tv", 0}, {"TipoCont_tv", ""}, {"inicio_tv", 0}, {"util_tv", 0},
+            {"AntProrr_tv", 0}, {"Tipo_idx", "0"}, {"ValidaFeriado_Obr", 0}, {"Valor_prc", 1000.0}, {"ValDescontoCusta_Prc", 0.0}, {"TotParc_Prc", 1},
+            {"AntecipaJurosLinear_ven", False}, {"ValorTaxaBol_Prc", 0.0}, {"ValDescontoImposto_Prc", 0.0}, {"Multa_Ven", 0.0}, {"MultaFracionada_Ven", False},
+            {"Juros_Ven", 0.0}, {"JurosParc_Prc", 0.0}, {"PorcSegJuros_prc", 0.0}, {"AmortParc_Prc", 0}, {"CarenciaAtraso_prc", 0}, {"CarenciaAtraso_Ven", 0},
+            {"RetroagirIdx_Ven", 0}, {"GrupoIdx_Prc", 0}, {"Data_Prc", #6/3/2024#}, {"DtIdxParc_Prc", #6/3/2024#}, {"DtJurParc_Prc", #6/3/2024#},
+            {"DataSegJuros_prc", DBNull.Value}, {"DtParc_Prc", #6/3/2024#}, {"DataBaseResiduo_Ven", #6/3/2024#}, {"BegEndParc_Prc", 0}, {"JurContrato_Ven", False},
+            {"GerarResiduo_Ven", False}, {"ReajusteAnual_Ven", False}, {"ValorResiduo_Prc", 0.0}, {"DtJurosComJuros_prc", 0}, {"CobrarJurosRecPosChave_Ven", 0},
+            {"AntecipaCorrecao_Ven", 0}, {"AnteciparCorrecaoProxPer_ven", False}, {"CarenciaAtrasoCorrecao_prc", 0}, {"CarenciaAtrasoCorrecao_Ven", 0},
+            {"CorrecaoProRata_Ven", 0}, {"CorrecaoAtr_Ven", 0}, {"CobrarMulta_prc", 1}, {"CobrarCorrecao_prc", 1}, {"CobrarJurosAtr_prc", 1},
+            {"AniversarioContr_Ven", 0}, {"PeriodoMesReajuste_ven", 12}, {"ZerarCorrecaoNegativa_ven", False}, {"CorrecaoCrescente_ven", False},
+            {"CorrecaoAtrasoPerson_ven", False}, {"JurosAnual_ven", 0}, {"PeriodoMesJuros_ven", 0}, {"CobrarJurosProRata_prc", False},
+            {"CobrarJurosProRataPrimeiroMes_prc", False}, {"JuroAtrasoMensal_ven", False}}
+        For Each valor In valores
+            colunas(valor.Key) = valor.Value
+        Next
+        Dim tabela As New DataTable
+        For Each coluna In colunas
+            tabela.Columns.Add(coluna.Key)
+        Next
+        Return tabela.Rows.Add(colunas.Values.ToArray())
+    End Function
+
+    ''' <summary>
+    ''' 004 Validacoes.Recebimentos (the check 018 GerRecebimento runs before a receipt): a receipt dated before the sale's
+    ''' last maintenance, a cession of rights (type 2) after a change of parameters (type 4), is refused as received
+    ''' before it, and the cession keeps its date (its type allows no change of it).
+    ''' </summary>
+    <Fact>
+    Public Sub RecebimentoAnteriorAUltimaManutencaoDeCessaoNaoMudaSuaData()
+        _banco.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Data_Ven, Status_Ven) VALUES (3113, 'UH1', 1, '2026-01-10', 0)")
+        _banco.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc) VALUES (3113, 'UH1', 1, 1, 'P', 1)")
+        _banco.Executar("INSERT INTO VendaHist (Empresa_vhist, Obra_vhist, NumVend_vhist, Num_vhist, TipoMnt_vhist, DataMnt_vhist, DataVen_vhist) VALUES (3113, 'UH1', 1, 1, 4, '2026-02-01', '2026-01-10'), (3113, 'UH1', 1, 2, 2, '2026-03-01', '2026-01-10')")
+
+        Dim recebimentos As New Talledex.UAU.Comp.Validacoes.Recebimentos
+        recebimentos.AdicionarRecebimentos(3113, "UH1", 1, 1, 1, "P", "2026-01-10", "2026-02-15", "")
+        ' The fiscal closing check of a change of the history's date reads its dates day first, as the site's culture (pt-BR).
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            Assert.Contains("possuem data de recebimento inválida", recebimentos.ValidarRecebimentos(0))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Assert.Equal(#3/1/2026#, CDate(_banco.Consultar("SELECT DataMnt_vhist FROM VendaHist WHERE Empresa_vhist = 3113 AND Num_vhist = 2")))
+    End Sub
 End Class

@@ -1344,4 +1344,24 @@ Public Class ProspectTests
         api.Postar("Prospect/EnviarEmailInternoExternoComentAcomp", "{""num_prosp"":66020,""num_grlc"":66020,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""login"":""com66""}")
         api.AssertEmailExterno("cad66@example.com", "Ligou 66020")
     End Sub
+
+    ''' <summary>
+    ''' A batch whose first prospect lists as dependents a legal entity and then a natural person: the link to the legal
+    ''' entity is not saved, the one listed after it is.
+    ''' </summary>
+    <Fact>
+    Public Sub DependenteListadoDepoisDaPessoaJuridicaEImportado()
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (31170, 'Site 31170', 0)")
+        api.Executar("INSERT INTO GrauParentesco (Num_Gpar, Descricao_Gpar) SELECT 3, 'Filho' WHERE NOT EXISTS (SELECT 1 FROM GrauParentesco WHERE Num_Gpar = 3)")
+        Dim dependente = Function(numero As Integer) $"<DependenteImpInfo><NumPpt_Pdep>1</NumPpt_Pdep><NumPptDep_Pdep>{numero}</NumPptDep_Pdep><NumGPar_Pdep>3</NumGPar_Pdep></DependenteImpInfo>"
+        Dim prospect = Function(numero As Integer, nome As String, tipo As Integer, dependentes As String) $"<ProspectImp><Prospect><Num_ppt>{numero}</Num_ppt><Nome_ppt>{nome}</Nome_ppt>" &
+            $"<Tipo_ppt>{tipo}</Tipo_ppt><NumCcm_ppt>31170</NumCcm_ppt></Prospect><Telefones><ProspectTelImpInfo><Fone_ptl>3223117{numero}</Fone_ptl><DDD_ptl>62</DDD_ptl>" &
+            $"<Tipo_ptl>0</Tipo_ptl><Principal_ptl>1</Principal_ptl></ProspectTelImpInfo></Telefones>{dependentes}</ProspectImp>"
+        Dim xml = "<LoteProspect xmlns=""http://www.erp.example"">" & prospect(1, "Ana 31171", 0, "<Dependentes>" & dependente(2) & dependente(3) & "</Dependentes>") &
+            prospect(2, "Firma 31172", 1, "") & prospect(3, "Caio 31173", 0, "") & "</LoteProspect>"
+
+        Assert.Contains("<Sucesso>true</Sucesso>", api.Postar("Prospect/ImportarProspect", JsonConvert.SerializeObject(New With {xml})))
+        Assert.Equal("1 Caio 31173", api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + ISNULL(MAX(d.Nome_ppt), '-') FROM ProspectDependente INNER JOIN Prospect a ON a.Num_ppt = NumPpt_Pdep " &
+            "INNER JOIN Prospect d ON d.Num_ppt = NumPptDep_Pdep WHERE a.Nome_ppt = 'Ana 31171'"))
+    End Sub
 End Class

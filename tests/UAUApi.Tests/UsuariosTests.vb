@@ -510,4 +510,14 @@ Public Class UsuariosTests
         Assert.Equal({"25537 Empresa 25537 V2560 Torre 25537"}, JArray.Parse(api.Postar("Usuarios/RetornarEmpresasObrasUsuario", "{""usuario"":""U25537""}")).
             Select(Function(o) $"{o("Codigo_emp")} {o("Desc_emp")} {o("Cod_obr")} {o("Descr_obr")}"))
     End Sub
+
+    ''' <summary>A login no user has is answered with no user, and whether the asker may edit, not with a server error.</summary>
+    <Fact>
+    Public Sub LoginSemUsuarioRetornaUsuarioVazio()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, UsarSeguranca_Usr) VALUES ('U31150', 'Ana 31150', 0, 1)")
+
+        Dim usuario = JObject.Parse(api.Postar("Usuarios/RetornaUsuario", "{""usuario"":""U31159"",""usuarioLogado"":""U31150""}"))
+        Assert.Equal(JTokenType.Null, usuario("Usuario").Type)
+        Assert.True(usuario.Value(Of Boolean)("permissaoEdit"))
+    End Sub
 End Class
