@@ -10,7 +10,6 @@ Imports Talledex.UAU.Interfaces.Infra.Webhook
 Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.Utils.Excel
 Imports System.data
-Imports System.Linq
 Imports System.Runtime.InteropServices.Marshal
 Imports System.ServiceModel
 Imports System.Text
