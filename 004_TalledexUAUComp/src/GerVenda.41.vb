@@ -112,7 +112,7 @@ Partial Public Class GerVenda
 #Region "Consulta Parcela Prepadado"
     Public Function ConsultaListaParcelaPorChave(ByVal listaParcelas As List(Of Repositorio.VendaCarteiraReceberRecebida)) As List(Of Repositorio.ContasReceber)
         Dim Sql As New StringBuilder
-        Dim entity As New Repositorio.ContasReceber
+        Dim entity As Repositorio.ContasReceber
         Dim listaReceber As New List(Of Repositorio.ContasReceber)
 
         ' An empty list gives an empty result, and Nothing throws NullReferenceException.
