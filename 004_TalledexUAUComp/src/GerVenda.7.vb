@@ -447,8 +447,8 @@ Partial Public Class GerVenda
             ExcluirContasReceberHist(empresa, obra, numeroVenda, numeroHistorico)
             ExcluirPlanoIndexadorHist(empresa, obra, numeroVenda, numeroHistorico)
             ExcluirVendasSeguroHist(empresa, obra, numeroVenda, numeroHistorico)
-            Dim ivh As New ItensVendaHist
-            ivh.ExecuteSql(ExcluirParcelasCriadasNaRenegociacaoSQL(empresa, obra, numeroVenda, numeroHistorico))
+            Dim parcelasRenegociacao As New ParcelasCriadasNaRenegociacao
+            parcelasRenegociacao.ExecuteSql(ExcluirParcelasCriadasNaRenegociacaoSQL(empresa, obra, numeroVenda, numeroHistorico))
             ExcluirControleComissaoHist(empresa, obra, numeroVenda, numeroHistorico)
             ExcluirVendaHist(empresa, obra, numeroVenda, numeroHistorico)
 
@@ -462,7 +462,7 @@ Partial Public Class GerVenda
     ''' <summary>
     ''' This script also deletes from RecebidasHist and RecebePgtoDivHist and removes the parcels
     ''' created in renegotiation. ExcluirHistoricoDaVenda runs these steps too, so the two paths
-    ''' remove the same set of rows. Keep that in mind when adding a table to either one.
+    ''' remove the same set of rows. A table added to one must be added to the other.
     ''' </summary>
     Public Function ExcluirHistoricoDaVendaSQL(empresa As Short, obra As String, numeroVenda As Integer, numeroHistorico As Integer) As String
 
