@@ -229,8 +229,8 @@ Namespace ImportaDados
                 infoPesFis = New PesFisInfo
 
                 With infoPesFis
-                    ' Only numeric text above zero is copied. Empty or non-numeric text is skipped and
-                    ' left to the field checks, which report it.
+                    ' Only numeric text above zero is copied. Empty text is skipped, and so is
+                    ' non-numeric text, which the field checks report.
                     If IsNumeric(NumPro_pf) AndAlso NumPro_pf > 0 Then .NumPro_pf = NumPro_pf
                     If String.IsNullOrEmpty(Cargo_pf) = False Then .Cargo_pf = Cargo_pf
                     If Dtadm_pf = Nothing = False Then .Dtadm_pf = Dtadm_pf
