@@ -1286,9 +1286,8 @@ Partial Public Class ImportacaoDetalheImovel
 
         PosicaoExpNumero = InStr(NumeroExp, "E-")
 
-        Dim ValorDecimal As Decimal = If(PosicaoExpNumero > 0, NumeroExp.Substring(0, PosicaoExpNumero - 1).Replace(".", ","), "0")
-
         If PosicaoExpNumero > 0 Then
+            Dim ValorDecimal As Decimal = NumeroExp.Substring(0, PosicaoExpNumero - 1).Replace(".", ",")
             ExpNumero = NumeroExp.Substring(PosicaoExpNumero + "E-".Length - 1)
             NumeroDecimal = "0," & StrDup(ExpNumero - 1, "0") & ValorDecimal.ToString.Replace(",", "").Replace(".", "")
         Else
