@@ -1759,7 +1759,7 @@ Namespace IntegracaoMobileAPI.PedidoCompra
 
                 ' Busca primeiro o preco minimo do insumo na CInsOrca
                 insumos.loadDefaultView(sql)
-                If insumos.RowCount = 0 OrElse IsDBNull(insumos.GetColumn("Minpreco_cio")) Then
+                If insumos.IsColumnNull("Minpreco_cio") Then
                     ' Busca preco do insumo na CompIns
                     sql = $"
                                 SELECT preco_cins
