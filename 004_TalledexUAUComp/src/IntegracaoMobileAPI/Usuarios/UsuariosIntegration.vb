@@ -181,7 +181,8 @@ Namespace IntegracaoMobileAPI.Usuarios
                         WHERE Login_usr = '{Replace(login, "'", "''")}'
                         "
 
-            ' The login is matched exactly, and only the first row is returned.
+            ' The login is matched exactly. Only the first row is returned, and Nothing when no user
+            ' has that login.
             Dim lista As List(Of Commons.DTOs.DadosUsuarioDTO) = New ItensCotServ_temp().ToList(Of Commons.DTOs.DadosUsuarioDTO)(sql)
             If lista.Count = 0 Then
                 Return Nothing
