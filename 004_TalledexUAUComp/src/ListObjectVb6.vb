@@ -38,8 +38,8 @@ Public Class ListObjectVb6
     End Function
 
     ''' <summary>
-    ''' The key starts at the current count. For example, add two values (keys 0 and 1), remove key 0, and
-    ''' the next AddValor skips key 1, which already exists, and uses key 2.
+    ''' The key starts at the current count. For example, add two values (keys 0 and 1), remove
+    ''' key 0, and the next AddValor skips key 1, which already exists, and uses key 2.
     ''' </summary>
     Public Sub AddValor(value As Object)
         Dim chave As Integer = Valores.Count
