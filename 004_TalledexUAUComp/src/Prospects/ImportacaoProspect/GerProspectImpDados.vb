@@ -296,7 +296,7 @@ Namespace Prospects.ImportacaoProspect
 
                                 Dim temp = ListaTmpProspects.Item(CType(MeuDependenteTemp.NumPptDep_Pdep, Integer))
 
-                                ' Continue For moves on to the next dependent of the current prospect.
+                                ' Continue For moves on to the next dependent of this prospect.
                                 ' When either side has Tipo_ppt = 1, this dependent is not saved,
                                 ' but the ones listed after it for the same prospect still are.
                                 If (GerProspect.ConsultarProspectPorChave(NumProsTemporario).Tipo_ppt = 1) Or (GerProspect.ConsultarProspectPorChave(CType(temp, Integer)).Tipo_ppt = 1) Then
