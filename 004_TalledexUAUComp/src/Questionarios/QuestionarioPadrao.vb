@@ -97,10 +97,12 @@ Public Class QuestionarioPadrao
 
             Dim valido As Boolean = False
 
-            ' Unlike SomarPesoPerguntaPorFormulario, there is no Nothing check, so a questionnaire
-            ' without a question list throws NullReferenceException here.
+            ' Unlike SomarPesoPerguntaPorFormulario, Perguntas_Quest is not checked for Nothing, so
+            ' a questionnaire without a question list throws NullReferenceException here.
             For Each item In Perguntas_Quest
-                If item.Respostas_PergForm IsNot Nothing Then listaR.AddRange(item.Respostas_PergForm)
+                If item.Respostas_PergForm IsNot Nothing Then
+                    listaR.AddRange(item.Respostas_PergForm)
+                End If
             Next
 
             If listaR.Count > 0 Then
