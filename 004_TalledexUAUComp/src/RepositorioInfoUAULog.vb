@@ -18,22 +18,22 @@ Public Class RepositorioInfoUAULog
                     Optional arquivoComCaminhoCompleto As String = Nothing
                     ) As List(Of AgendamentoInfoUAULog)
 
-        ' When both arguments are given, arquivo wins. When neither is given, the path last set is
-        ' reused. The chosen path stays set for later calls, including inserirLog.
-        SyncLock bloqueioLog
-        If Not arquivo Is Nothing Then
-            arquivoInfoUAU_XML_Log = caminhoDiretorioArquivoInfoUAU_XML_Log & arquivo
-
-        ElseIf Not arquivoComCaminhoCompleto Is Nothing Then
-            arquivoInfoUAU_XML_Log = arquivoComCaminhoCompleto
-        End If
-
         Try
 
             Dim retorno As List(Of AgendamentoInfoUAULog)
             ' SyncLock takes the shared lock object, so every caller of this class is serialized
-            ' on the shared path and open file.
+            ' on the shared path and open file, from choosing the path to closing the file.
             SyncLock bloqueioLog
+                ' When both arguments are given, arquivo wins. When neither is given, the path
+                ' last set is reused. The chosen path stays set for later calls, including
+                ' inserirLog.
+                If Not arquivo Is Nothing Then
+                    arquivoInfoUAU_XML_Log = caminhoDiretorioArquivoInfoUAU_XML_Log & arquivo
+
+                ElseIf Not arquivoComCaminhoCompleto Is Nothing Then
+                    arquivoInfoUAU_XML_Log = arquivoComCaminhoCompleto
+                End If
+
                 ArquivoLogInfoUAU.arquivo = abreOuCriaArquivo(caminhoDiretorioArquivoInfoUAU_XML_Log, arquivoInfoUAU_XML_Log, False)
                 Try
                     retorno = buscarDadosLog().logs
@@ -55,7 +55,6 @@ Public Class RepositorioInfoUAULog
         Catch ex As Exception
             Throw
         End Try
-        End SyncLock
 
     End Function
 
