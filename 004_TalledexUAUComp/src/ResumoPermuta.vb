@@ -257,7 +257,7 @@ Public Class ResumoPermuta
             If setViab.IsColumnNull("CategPermuta_Set") = False Then
                 listaPeriodos = mCenarioViab.RetornaListaPeriodos(mCenarioViab.ConsultarPeriodoSetPorCategoria(setViab.CategPermuta_Set), False)
                 ' Enumerable.Min throws on an empty list, so a permuta category with no periods
-                ' keeps the default date. Only the financial permuta category is read.
+                ' skips it and keeps the default date. Only the financial permuta category is read.
                 If listaPeriodos.Count > 0 Then
                     repMin = listaPeriodos.Min(Function(o) o.Mes_Per)
                 End If
