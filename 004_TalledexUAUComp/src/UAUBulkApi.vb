@@ -392,7 +392,7 @@ Partial Public Class UAUBulkApi
                                     ' Waits for the split to finish before the table is
                                     ' cleared in Finally.
                                     th.Join()
-                                    If erroDivisao IsNot Nothing Then Throw erroDivisao
+                                    If erroDivisao IsNot Nothing Then ErrosOcorridos.Add(bulkEx)
                                 Catch exthreading As Exception
                                     ErrosOcorridos.Add(bulkEx)
                                 End Try
@@ -416,8 +416,8 @@ Partial Public Class UAUBulkApi
             ' succeeds or fails, so the caller cannot reuse it.
             dt.Clear()
             dt.Dispose()
-            ' When fecharTransacao is true, the connection is closed even if the caller passed
-            ' it in. Errors on close are ignored.
+            ' The connection is closed when fecharTransacao is true, even if the caller passed
+            ' it in, and always when it was opened here. Errors on close are ignored.
             If fecharTransacao OrElse Conexao Is Nothing Then
                 If fecharTransacao AndAlso transacao IsNot Nothing Then transacao.Dispose()
                 Try
@@ -499,7 +499,8 @@ Partial Public Class UAUBulkApi
             dt.ImportRow(dtOrigem.Rows(index))
         Next
 
-        ' Each half is loaded with fecharTransacao false.
+        ' Each half is loaded with fecharTransacao false, so neither half commits or closes
+        ' the caller's transaction and connection.
         BulkInsert(dt, tabela, transacao, Conexao, False)
         dt.Clear()
 
