@@ -36,7 +36,7 @@ Namespace UtilDicionario
             If casaDecimais >= decimais.Length Then Return valor
             'cortamos as casas que excederem o que desejamos
             decimais = decimais.ToString().Substring(0, casaDecimais)
-            'concatenamos o valor antes da virgula originalmente
+            'concatenamos a parte inteira original e as casas cortadas, com ponto decimal
             resto = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}.{1}", Math.Truncate(valor), decimais)
             'temos o valor com a quantidade de casas decimais desejadas
             Return Convert.ToDecimal(resto, System.Globalization.CultureInfo.InvariantCulture)
