@@ -174,13 +174,9 @@ Namespace Utilitarios.Certificado.x509
                 If CertificadoDigitalTipo(Certificado) <> "A3" Or String.IsNullOrEmpty(NumeroPIN) Then
                     Return True
                 End If
-                ' If the provider key is missing, these calls throw and the Catch returns False.
-                Dim chaveProvedores As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", False)
-                Dim key As RegistryKey = chaveProvedores.OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
-                chaveProvedores.Close()
-                Dim nomeChave As String = key.Name
-                key.Close()
-                If nomeChave Is Nothing Then
+                ' If the provider key is missing, NomeChaveProvedorSafeSign throws and the Catch
+                ' returns False.
+                If NomeChaveProvedorSafeSign() Is Nothing Then
                     Return False
                 Else
                     m_cspParams = New CspParameters(1, "SafeSign Standard Cryptographic Service Provider")
@@ -214,12 +210,7 @@ Namespace Utilitarios.Certificado.x509
                 If CertificadoDigitalTipo(Certificado) <> "A3" Or String.IsNullOrEmpty(NumeroPIN) Then
                     Return True
                 End If
-                Dim chaveProvedores As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", False)
-                Dim key As RegistryKey = chaveProvedores.OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
-                chaveProvedores.Close()
-                Dim nomeChave As String = key.Name
-                key.Close()
-                If nomeChave Is Nothing Then
+                If NomeChaveProvedorSafeSign() Is Nothing Then
                     Return False
                 Else
                     ' Same steps as InicializarCertificadoV3 except for the provider type passed
@@ -239,6 +230,18 @@ Namespace Utilitarios.Certificado.x509
                 Return False
             End Try
             Return True
+        End Function
+        ''' <summary>
+        ''' Reads the provider's registry key and closes both keys it opens. A missing key makes
+        ''' this throw.
+        ''' </summary>
+        Private Function NomeChaveProvedorSafeSign() As String
+            Dim chaveProvedores As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Cryptography\\Defaults\\Provider", False)
+            Dim key As RegistryKey = chaveProvedores.OpenSubKey("SafeSign Standard Cryptographic Service Provider", False)
+            chaveProvedores.Close()
+            Dim nomeChave As String = key.Name
+            key.Close()
+            Return nomeChave
         End Function
         Public Function CertificadoDigitalTipo(ByVal certificado As X509Certificate2) As String
             Try
