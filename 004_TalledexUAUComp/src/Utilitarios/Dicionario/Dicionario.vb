@@ -502,6 +502,8 @@ Public MustInherit Class Dicionario
 
                         If tag.Dicionario.ContainsKey(nomePropriedade) Then
 
+                            ' Cleared first, so a failing read reports no value rather than the
+                            ' previous property's.
                             valor = Nothing
                             valor = RetornaValorPropriedade(propriedade, tag)
                             'preenchePropriedade do objetoEvento
