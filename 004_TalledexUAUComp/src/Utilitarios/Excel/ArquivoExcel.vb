@@ -1007,6 +1007,10 @@ Public Class ArquivoExcel
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Quits Excel without asking to save open workbooks, ignoring a failed Quit, and releases
+    ''' the COM object.
+    ''' </summary>
     Private Sub EncerrarExcel(ByVal oApp As ExcelInterop.Application)
         Try
             oApp.DisplayAlerts = False
