@@ -13,8 +13,7 @@ Namespace Utilitarios.Web.JSON
                 Dim s As New DataContractJsonSerializer(GetType(TType))
                 Using ms As New MemoryStream
                     s.WriteObject(ms, Objeto)
-                    ' The serializer writes UTF-8. Text from here must be
-                    ' read back with the same encoding.
+                    ' The serializer writes UTF-8. Text from here must be read back as UTF-8.
                     Return System.Text.Encoding.UTF8.GetString(ms.ToArray())
                 End Using
             Catch
