@@ -9,9 +9,7 @@ Public Class ValidarNulo(Of TEntity)
         For Each Propriedade As System.Reflection.PropertyInfo In entidade.GetType().GetProperties()
             If Not Propriedade Is Nothing Then
                 If Propriedade.GetValue(entidade, Nothing) Is Nothing Then
-                    If String.IsNullOrEmpty(Convert.ToString(Propriedade.GetValue(entidade, Nothing))) Then
-                        Propriedade.SetValue(entidade, DBNull.Value, Nothing)
-                    End If
+                    Propriedade.SetValue(entidade, DBNull.Value, Nothing)
                 End If
             End If
         Next
