@@ -69,20 +69,20 @@ Public Class WebGetRequest
     Public Function ObterRespostaRequisicao(Optional encode As String = "utf-8") As String
         Try
             Using response As HttpWebResponse = DirectCast(Request.GetResponse(), HttpWebResponse)
-            Dim responseMessage As String = String.Empty
-            ' GetResponse already throws WebException for 4xx and 5xx replies. This branch only
-            ' sees other non-200 statuses it returns, such as 201 or 204.
-            If response.StatusCode = HttpStatusCode.OK Then
-                Using responseStream As StreamReader = New StreamReader(response.GetResponseStream(),
-                                                                      Encoding.GetEncoding(encode))
-                responseMessage = responseStream.ReadToEnd()
-                End Using
-            Else
-                Throw New Exception("Status da resposta de requisição: " & CInt(response.StatusCode) & " - " &
-                                    response.StatusDescription)
-            End If
+                Dim responseMessage As String = String.Empty
+                ' GetResponse already throws WebException for 4xx and 5xx replies. This branch only
+                ' sees other non-200 statuses it returns, such as 201 or 204.
+                If response.StatusCode = HttpStatusCode.OK Then
+                    Using responseStream As StreamReader = New StreamReader(response.GetResponseStream(),
+                                                                            Encoding.GetEncoding(encode))
+                        responseMessage = responseStream.ReadToEnd()
+                    End Using
+                Else
+                    Throw New Exception("Status da resposta de requisição: " & CInt(response.StatusCode) & " - " &
+                                        response.StatusDescription)
+                End If
 
-            Return responseMessage
+                Return responseMessage
             End Using
         Catch ex As Exception
             Throw
