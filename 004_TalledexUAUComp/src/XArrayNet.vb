@@ -118,9 +118,7 @@ Public Class XArrayNet
 
             'validação da chave na lista de valores
             Dim chave As String
-            ' pos2 = -1 means no second position, so Value(1, -1) uses key "1", unless the second
-            ' dimension allows -1.
-            If pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1) Then
+            If SemSegundaPosicao(pos2) Then
                 chave = pos1
                 ValidaValorInformado(pos1)
             Else
@@ -138,7 +136,7 @@ Public Class XArrayNet
             Dim chave As String
 
             '' validação da chave
-            If pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1) Then
+            If SemSegundaPosicao(pos2) Then
                 chave = pos1
                 ValidaValorInformado(pos1)
             Else
@@ -156,6 +154,12 @@ Public Class XArrayNet
 
         End Set
     End Property
+
+    ' pos2 = -1 means no second position, so Value(1, -1) uses key "1", unless the second
+    ' dimension allows -1.
+    Private Function SemSegundaPosicao(ByVal pos2 As Integer) As Boolean
+        Return pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1)
+    End Function
 
     'Validação do valor informado. Os valores informados devem estar dentro dos limites já determinados para todas as dimensões
     Private Sub ValidaValorInformado(ByVal ParamArray posicoes() As Integer)
