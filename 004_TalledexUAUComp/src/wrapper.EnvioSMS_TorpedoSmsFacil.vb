@@ -83,7 +83,7 @@ Public Class EnvioSMS_TorpedoSmsFacil
 		' set, and that happens once.
 		Dim info As New Talledex.UAU.Repositorio.InfoUAUSMSInfo
 		Dim retornoList As New List(Of Mensagem)
-		Dim msgRetorno As New Mensagem
+		Dim msgRetorno As Mensagem
 		' Maximum count of numbers sent in one request when every row has the same text.
 		Dim limiteEnvio As Integer = 1000
 		Dim quantEnvios As Integer = 0
