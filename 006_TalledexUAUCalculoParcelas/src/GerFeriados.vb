@@ -90,7 +90,7 @@ Public Class GerFeriados
             SyncLock ListaFeriadosEmpresasTotal
                 Dim ListaFeriadosEmpresas2 = (From f In ListaFeriadosEmpresasTotal
                                          Where (f.EmpAtiva_Fer = Empresa)).ToList
-                ' A cache hit records the company in CarregouFeriadosEmpresa and returns. A company with
+                ' A cache hit sets CarregouFeriadosEmpresa and returns. A company with
                 ' no holidays never hits, so it is queried again each time it follows another
                 ' company.
                 If ListaFeriadosEmpresas2 IsNot Nothing AndAlso ListaFeriadosEmpresas2.Count > 0 Then
