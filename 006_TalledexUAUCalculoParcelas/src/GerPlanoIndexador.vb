@@ -405,7 +405,7 @@ Public Class GerPlanoIndexador
                     I = ListaVendas.Count - 1
                 Else
                     ' TryGetValue writes the current dictionary entry into temp, or Nothing when
-                    ' there was none. That value is what gets added at the end when the key is absent.
+                    ' there was none. The TryAdd at the end adds it only when the key is absent.
                     DicVendas.TryGetValue(ChaveDic, temp)
                 End If
                 ListaVendas.Item(I).Historico = False
