@@ -323,7 +323,6 @@ Public Class GerValIdx
       Return (From o In result Order By o.Data_vi Ascending).ToList()
 
     Catch ex As Exception
-      ' Any failure is passed on to the caller.
       Throw
     End Try
   End Function
