@@ -249,6 +249,7 @@ Public Class CancelarEntrega
                     End If
                 Next
                 If processosRemocao.ToString <> "" Then
+                    ' RemoveAll moves items while it runs, so positions are read from a copy.
                     Dim listaOriginal As New List(Of ItemEntregaCancelar)(_listaItensCancelar)
                     _listaItensCancelar.RemoveAll(Function(processo) processosRemocao.ToString.Contains("|" & CStr(listaOriginal.IndexOf(processo)) & "|"))
                 End If
