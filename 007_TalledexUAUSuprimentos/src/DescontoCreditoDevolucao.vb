@@ -139,7 +139,7 @@ Public Class DescontoCreditoDevolucao
     End Function
     Public Sub VincularDescCreditoDevExtratoDev(empresa As Integer, obra As String, processo As Integer, devolucao As Integer, NumEdm_acd As Integer)
         Dim oAcrescentandoDescontoProc As AcrescDesc_Proc = New AcrescDesc_Proc
-        Dim oAcrescentandoDescontoProcInfo As AcrescDesc_ProcInfo = New AcrescDesc_ProcInfo
+        Dim oAcrescentandoDescontoProcInfo As AcrescDesc_ProcInfo
         Try
             ' Loads the linked discount of this return so its NumEdm_acd can be set.
             oAcrescentandoDescontoProc.ConsultarAcrescDescProc(empresa, obra, processo, devolucao, -1, TipoDesconto.vinculado)
