@@ -703,7 +703,6 @@ Public Class EnvioOC
         Catch ex As Exception
             ' A failure writing the local copy also ends up here. The order then keeps the success
             ' already confirmed by the service, so it is not sent again.
-            resultadoEnvio.Sucesso = respostaHttp IsNot Nothing AndAlso resultadoEnvio.Sucesso
             resultadoEnvio.Mensagem = If(resultadoEnvio.Sucesso, ex.Message, $"Não foi possível conectar à URL: {Me.Rota}. {ex.Message}")
         Finally
             respostaHttp?.Dispose()
