@@ -356,7 +356,7 @@ Partial Public Class GerAcompEntrega
     ''' </summary>
     Public Function VerificarExisteHorasServicoPorPatrimonio(codEmpresa As String, codObra As String, codProcesso As String, codInsumo As String) As ResultadoExecucao
         Dim res As New ResultadoExecucao
-        Dim patHorasServ As New PatrimonioHorasServ
+        Dim patHorasServ As PatrimonioHorasServ
         Dim pat As New Patrimonio
 
         Try
@@ -397,7 +397,7 @@ Partial Public Class GerAcompEntrega
     ''' </summary>
     Public Function VerificarExisteManutencaoPorPatrimonio(codEmpresa As String, codObra As String, codProcesso As String, codInsumo As String) As ResultadoExecucao
         Dim res As New ResultadoExecucao
-        Dim patManut As New Manutencao
+        Dim patManut As Manutencao
         Dim pat As New Patrimonio
 
         Try
@@ -435,7 +435,7 @@ Partial Public Class GerAcompEntrega
     ''' </summary>
     Public Function VerificarExisteDeprecicaoPorPatrimonio(codEmpresa As String, codObra As String, codProcesso As String, codInsumo As String) As ResultadoExecucao
         Dim res As New ResultadoExecucao
-        Dim patDepAno As New DepreciacaoAno
+        Dim patDepAno As DepreciacaoAno
         Dim pat As New Patrimonio
 
         Try
