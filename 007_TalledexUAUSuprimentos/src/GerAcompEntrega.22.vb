@@ -338,7 +338,8 @@ Partial Public Class GerAcompEntrega
             End If
 
             'Caso seja obra própria os patrimônios gerados ficarão disponíveis, ou seja, status = 1
-            resultado.Sucesso = AtualizarStatusPatrimonio(item.Empresa_item, item.ObraProc_Item, item.NumProc_Item, 1, item.CodInsProc_Item, precoNovo) And (qtdeAcompanhada >= item.QtdeProc_Item OrElse resultado.Sucesso)
+            ' When records had to be deleted above, a failed deletion keeps the result failed.
+            resultado.Sucesso = AtualizarStatusPatrimonio(item.Empresa_item, item.ObraProc_Item, item.NumProc_Item, 1, item.CodInsProc_Item, precoNovo) And (qtdeAcompanhada >= item.QtdeProc_Item Or resultado.Sucesso)
 
             ' A depreciation record is written only for assets that carry a depreciation code.
             If listaPatrimonio.Count > 0 Then
