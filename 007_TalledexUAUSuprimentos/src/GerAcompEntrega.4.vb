@@ -145,8 +145,8 @@ Partial Public Class GerAcompEntrega
                 & "                And pv.NumProcVinc_PrVinc = TabProcesso.Num_Proc {0}" _
                 & "                And cp.Status_pag = 1) As ProcPai) AS ProcPai {0}", Environment.NewLine)
 
-            ' The INNER JOIN to DadosProcParam drops any process that has no parameter row, while a
-            ' process with no matching supplier is kept. Notfisc_Proc is grouped per process, so TemNota is 1 or
+            ' The INNER JOIN to DadosProcParam drops any process with no parameter row, but one with
+            ' no matching supplier is kept. Notfisc_Proc is grouped per process, so TemNota is 1 or
             ' NULL and never multiplies rows. For the delivery date, only the history row with the
             ' highest Num_HDt is kept, which is NULL when there is none. DiasParaEntrega is
             ' therefore negative once that date has passed.
