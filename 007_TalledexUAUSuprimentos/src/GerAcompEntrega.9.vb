@@ -127,16 +127,17 @@ Partial Public Class GerAcompEntrega
 
                 ' Example: deliveries of 4 (latest) and 6, cancelling 7, add 4 to the first row's
                 ' cancelled quantity and the remaining 3 to the second.
-                If historicos.Qtde_Hen - historicoInfo.QtdeCancelada_Hen >= quantidade Or quantidade <= 0 Then
+                Dim qtdeNaoCancelada As Double = historicos.Qtde_Hen - historicoInfo.QtdeCancelada_Hen
+                If qtdeNaoCancelada >= quantidade Or quantidade <= 0 Then
                     historicoInfo.QtdeCancelada_Hen = historicoInfo.QtdeCancelada_Hen + quantidade
                     gerenciadorEstoque.GravarHistoricoEntrega(historicoInfo)
                     Return True
                 Else
                     ' Only the part of the row not yet cancelled is added, which fills the row
                     ' up to its delivered quantity.
-                    quantidade = quantidade - (historicos.Qtde_Hen - historicoInfo.QtdeCancelada_Hen)
                     historicoInfo.QtdeCancelada_Hen = historicos.Qtde_Hen
                     gerenciadorEstoque.GravarHistoricoEntrega(historicoInfo)
+                    quantidade = quantidade - qtdeNaoCancelada
                 End If
 
                 historicos.DefaultView.MoveNext()
