@@ -1967,16 +1967,16 @@ String.Format("SELECT Cod_ins
             ' When the item/UF row is in the cached list, its flag is the previous value shown.
             ' Otherwise the previous value is shown as Vazio.
             Dim index As Integer = _listaCompInsEmAcordoCorporativoUF.FindIndex(Function(x) x.compIns = codigo AndAlso x.UF = UF AndAlso x.tipo = tipo)
-                textoComentario = $"Identificar controle de {If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "insumo", "serviço")} por acordo corporativo" & vbCrLf
-                textoComentario &= $"UF: {UF}" & vbCrLf
-                ' Flag labels: 1 Sim, 0 Não and any other value 2 Acordos.
-                textoComentario &= "Valor anterior: " & If(index < 0, "Vazio", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 1, "1 - Sim", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 0, "0 - Não", "2 - Acordos"))) & vbCrLf
-                textoComentario &= "Valor atual: " & If(valorAtualizado = 1, "1 - Sim", If(valorAtualizado = 0, "0 - Não", "2 - Acordos")) & vbCrLf
-                textoComentario &= $"Origem: {strOrigem}" & vbCrLf
-                ' The comment key is "Insumo " or "CompGeral " followed by the code, depending on
-                ' the item type.
-                _comandosSQL.AdicionarComando(gerenciadorAnexo.GerarSqlInserirComentario(UAUInfra.ContextoSeguranca.UsuarioUAU, 0, GerAnexo.TipoComentario.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", textoComentario))
-                _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", "", GerAnexo.TipoAtualizacaoAnexo.Adiciona, False))
+            textoComentario = $"Identificar controle de {If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "insumo", "serviço")} por acordo corporativo" & vbCrLf
+            textoComentario &= $"UF: {UF}" & vbCrLf
+            ' Flag labels: 1 Sim, 0 Não and any other value 2 Acordos.
+            textoComentario &= "Valor anterior: " & If(index < 0, "Vazio", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 1, "1 - Sim", If(_listaCompInsEmAcordoCorporativoUF(index).emAcordo = 0, "0 - Não", "2 - Acordos"))) & vbCrLf
+            textoComentario &= "Valor atual: " & If(valorAtualizado = 1, "1 - Sim", If(valorAtualizado = 0, "0 - Não", "2 - Acordos")) & vbCrLf
+            textoComentario &= $"Origem: {strOrigem}" & vbCrLf
+            ' The comment key is "Insumo " or "CompGeral " followed by the code, depending on
+            ' the item type.
+            _comandosSQL.AdicionarComando(gerenciadorAnexo.GerarSqlInserirComentario(UAUInfra.ContextoSeguranca.UsuarioUAU, 0, GerAnexo.TipoComentario.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", textoComentario))
+            _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", "", GerAnexo.TipoAtualizacaoAnexo.Adiciona, False))
             ' When blnExecutarComando is False, the comment commands stay queued in _comandosSQL
             ' for a later ExecutarComandos.
             If blnExecutarComando Then _comandosSQL.ExecutarComandos("GravarHistoricoDeAlteracaoUsoEmAcordoCorporativo", True)
