@@ -14,7 +14,8 @@ Namespace Importacao
         ''' Turns text like "1.5E-3" into a decimal without relying on the parser's exponent
         ''' support. The mantissa's digits are joined after "0," plus (exponent - 1) zeros: "1.5E-3"
         ''' gives "0,0015", so 0.0015 where the comma is the decimal separator. Only negative
-        ''' exponents ("E-") take this path; everything else goes straight to CDec.
+        ''' exponents ("E-") take this path; everything else goes to CDec with "." read as the
+        ''' decimal point, as the mantissa is.
         ''' </summary>
         Private Function ConverterNumeroComNotacaoExponencialParaDecimal(NumeroExp As String) As Decimal
             Dim NumeroConv As String = ""
