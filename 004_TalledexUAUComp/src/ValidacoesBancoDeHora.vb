@@ -187,8 +187,14 @@ Imports System.Text
                 bancoHoraSindicato = gerBancoHoras.ConsultarSindicatosPorBancoHora(codBancoHoras)
                 While Not bancoHoraSindicato.EOF
 
-                    ' The query also finds this bank's own link when it has no end date.
-                    If gerBancoHoras.ConsultaSeExistemDoisBancoHoraSindSemDataTermino(bancoHoraSindicato.DataInicio_bhs, bancoHoraSindicato.CodSind_bhs, bancoHoraSindicato.CodEmp_bhs).RowCount > If(bancoHoraSindicato.IsColumnNull("DataTermino_bhs"), 1, 0) Then
+                    ' The query also finds this bank's own open links, which are not a conflict.
+                    Dim bancosSemTermino = gerBancoHoras.ConsultaSeExistemDoisBancoHoraSindSemDataTermino(bancoHoraSindicato.DataInicio_bhs, bancoHoraSindicato.CodSind_bhs, bancoHoraSindicato.CodEmp_bhs)
+                    Dim existeOutroBanco As Boolean = False
+                    While Not bancosSemTermino.EOF
+                        If bancosSemTermino.Codigo_bch <> codBancoHoras Then existeOutroBanco = True
+                        bancosSemTermino.MoveNext()
+                    End While
+                    If existeOutroBanco Then
                         ' mensagemGeral also works as a flag, so the heading and the failure are
                         ' added once, before the first listed link.
                         If String.IsNullOrEmpty(mensagemGeral) Then
