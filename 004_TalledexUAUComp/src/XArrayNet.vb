@@ -158,7 +158,7 @@ Public Class XArrayNet
     ' pos2 = -1 means no second position, so Value(1, -1) uses key "1", unless the second
     ' dimension allows -1.
     Private Function SemSegundaPosicao(ByVal pos2 As Integer) As Boolean
-        Return pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1)
+        Return pos2 = -1 AndAlso (Chaves.Count < 2 OrElse Chaves(1).Minimo > -1 OrElse Chaves(1).Maximo < -1)
     End Function
 
     'Validação do valor informado. Os valores informados devem estar dentro dos limites já determinados para todas as dimensões
