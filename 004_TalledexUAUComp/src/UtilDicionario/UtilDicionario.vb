@@ -14,7 +14,7 @@ Namespace UtilDicionario
             Dim resto As Double
             If (Double.TryParse(valor.ToString(), resto)) AndAlso resto >= 0 Then
                 If (((valor - Math.Truncate(valor)) = 0)) Then
-                    Return resto.ToString("F0")
+                    Return CDec(valor).ToString("F0", System.Globalization.CultureInfo.InvariantCulture)
                 Else
                     Return resto
                 End If
