@@ -1441,8 +1441,7 @@ Imports Talledex.UAU.Repositorio
 
             'Não permitir inferior ao total mês a mês
             ' With no structure rows the SUM is DBNull, which ValC turns into 0.
-            Dim somaQtdeDistribuidaEstrutura As Double = 0
-            somaQtdeDistribuidaEstrutura = ValC(ConsultarEstruturaPlanPorServico(info.Empresa_ept, info.Obra_ept,
+            Dim somaQtdeDistribuidaEstrutura As Double = ValC(ConsultarEstruturaPlanPorServico(info.Empresa_ept, info.Obra_ept,
                                                                                           info.Prod_ept, info.Contrato_ept,
                                                                                           info.Item_ept, info.Serv_ept,
                                                                                           info.Sequencia_ept).GetDataSet().Tables(0).Compute("SUM(Qtde_ep)", ""))
