@@ -244,7 +244,7 @@ Partial Public Class GerProcessoPagamento
             Dim tipoDoc As Byte = 0
             Dim resultado As Integer = 0
 
-            Dim dadosProcVerificacao As New Dados_Proc
+            Dim dadosProcVerificacao As Dados_Proc
             resultadoExecucao.Sucesso = False
 
             empresa = dadosProcParc.GetColumn("Empresa_Proc")
