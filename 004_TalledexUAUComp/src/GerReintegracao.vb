@@ -113,7 +113,7 @@ Public Class GerReintegracao
                     .Where.Complementar_Res.Operator = WhereParameter.Operand.Equal
                     .Where.Complementar_Res.Value = 0
                     .Query.Load()
-                    If .RowCount > 0 AndAlso Not TypeOf .GetColumn("DataRescisao") Is DBNull Then
+                    If .RowCount > 0 AndAlso Not .IsColumnNull("DataRescisao") Then
                         Return CDate(.GetColumn("DataRescisao"))
                     Else
                         Return Nothing
@@ -970,7 +970,7 @@ Public Class GerReintegracao
                 End If
 
                 'Validar se existe calculo com data superior a data da rescisão/reintegração cancelada
-                If Not TypeOf dadosReinteg.GetColumn("DataRescisao_Res") Is DBNull Then
+                If Not dadosReinteg.IsColumnNull("DataRescisao_Res") Then
                     If ExisteMesFolhaFechadoAposReintFunc(dadosReinteg.GetInfoData(), CDate(dadosReinteg.GetColumn("DataRescisao_Res")), msg) Then
                         Resultado.AddMensagem(msg)
                         qtdeProcessos += 1
