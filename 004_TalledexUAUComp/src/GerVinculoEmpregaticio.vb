@@ -713,11 +713,7 @@ Public Class GerVinculoEmpregaticio
                 Using repMovFuncVinculo As New MovFuncVinculo
                     repMovFuncVinculo.Delete(info)
                     Using anx As New GerAnexo
-                        anx.ExcluirAnexos(String.Format("MOVFUNCVINCULO {0}-{1}-{2}-{3}",
-                                                                info.NumCapRH_MovFVinc.ToString,
-                                                                info.CodPes_MovFVinc.ToString,
-                                                                info.MesMov_MovFVinc.ToString("dd/MM/yyyy"),
-                                                                info.TipoCalculo_MovFVinc.ToString), 0, True, Nothing)
+                        anx.ExcluirAnexos(ChaveAnexoVinculo(info), 0, True, Nothing)
                     End Using
                 End Using
 
@@ -960,6 +956,16 @@ Public Class GerVinculoEmpregaticio
     End Sub
 
 
+    ' The note key is "MOVFUNCVINCULO cap-person-date-type", for example "MOVFUNCVINCULO
+    ' 15-320-<dd/MM/yyyy>-1". The "/" in the format is replaced by the current culture's
+    ' date separator. Notes are written and deleted under this same key.
+    Private Shared Function ChaveAnexoVinculo(ByVal info As MovFuncVinculoInfo) As String
+        Return "MOVFUNCVINCULO " & String.Join("-", info.NumCapRH_MovFVinc,
+                                               info.CodPes_MovFVinc,
+                                               info.MesMov_MovFVinc.ToString("dd/MM/yyyy"),
+                                               info.TipoCalculo_MovFVinc)
+    End Function
+
     Private Sub GravandoAnexoVinculo(ByVal info As MovFuncVinculoInfo,
                                  ByVal mensagem As String,
                                  ByVal usuario As String)
@@ -969,13 +975,7 @@ Public Class GerVinculoEmpregaticio
             Dim itens As List(Of String)
             gerAnexo = New GerAnexo
 
-            ' The note key is "MOVFUNCVINCULO cap-person-date-type", for example "MOVFUNCVINCULO
-            ' 15-320-<dd/MM/yyyy>-1". The "/" in the format is replaced by the current culture's
-            ' date separator.
-            strCriteria = "MOVFUNCVINCULO " & String.Join("-", info.NumCapRH_MovFVinc,
-                                                          info.CodPes_MovFVinc,
-                                                          info.MesMov_MovFVinc.ToString("dd/MM/yyyy"),
-                                                          info.TipoCalculo_MovFVinc)
+            strCriteria = ChaveAnexoVinculo(info)
 
             gerAnexo.InserirComentario(GerAnexo.TipoComentario.Interna,
                                            strCriteria,
