@@ -43,7 +43,6 @@ Public Class GerenciadorDeArquivos
                 modelArq.Write(modelArq.NewLine)
                 recordSet.MoveNext()
             Loop
-            modelArq.Close()
             End Using
             CriarArquivoUsandoRecordSet = True
         Catch ex As Exception
