@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.Globalization
 Imports System.Runtime.InteropServices
 Imports System.Text
-Imports System.Threading.Tasks
 Imports Talledex.UAU.DAL
 Namespace Utilitarios.BulkSqlUAU
 
@@ -142,42 +141,35 @@ Namespace Utilitarios.BulkSqlUAU
 #Region "Execute SQL"
         Protected Function ExecuteDeletesBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
             If Me.SQLDelete IsNot Nothing Then
-                ' Batches are dispatched in parallel but run one at a time on the shared
-                ' connection, so no order is kept among batches of the same kind. A
-                ' failing batch does not stop the others; its exception is recorded and the
-                ' remaining batches still run.
-                Parallel.ForEach(Me.SQLDelete, Sub(item As List(Of String))
-                                                   SyncLock listaErros
-                                                   Try
-                                                       ' All statements of a batch go to the server as one
-                                                       ' command, so up to 500 statements share one round
-                                                       ' trip.
-                                                       Dim query = String.Join(";", item.ToArray)
-                                                       Me.Conexao.Execute(query)
-                                                   Catch ex As SqlException
-                                                       listaErros.Add(New BDExceptions(ex))
-                                                   Catch ex As Exception
-                                                       listaErros.Add(New BDExceptions(ex))
-                                                   End Try
-                                                   End SyncLock
-                                               End Sub)
+                ' Batches run one at a time on the shared connection. A failing batch does not
+                ' stop the others; its exception is recorded and the remaining batches still run.
+                For Each item As List(Of String) In Me.SQLDelete
+                    Try
+                        ' All statements of a batch go to the server as one command, so up to 500
+                        ' statements share one round trip.
+                        Dim query = String.Join(";", item.ToArray)
+                        Me.Conexao.Execute(query)
+                    Catch ex As SqlException
+                        listaErros.Add(New BDExceptions(ex))
+                    Catch ex As Exception
+                        listaErros.Add(New BDExceptions(ex))
+                    End Try
+                Next
             End If
             Return listaErros
         End Function
         Protected Function ExecuteUpdatesBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
             If Me.SQLUpdate IsNot Nothing Then
-                Parallel.ForEach(Me.SQLUpdate, Sub(item As List(Of String))
-                                                   SyncLock listaErros
-                                                   Try
-                                                       Dim query = String.Join(";", item.ToArray)
-                                                       Me.Conexao.Execute(query)
-                                                   Catch ex As SqlException
-                                                       listaErros.Add(New BDExceptions(ex))
-                                                   Catch ex As Exception
-                                                       listaErros.Add(New BDExceptions(ex))
-                                                   End Try
-                                                   End SyncLock
-                                               End Sub)
+                For Each item As List(Of String) In Me.SQLUpdate
+                    Try
+                        Dim query = String.Join(";", item.ToArray)
+                        Me.Conexao.Execute(query)
+                    Catch ex As SqlException
+                        listaErros.Add(New BDExceptions(ex))
+                    Catch ex As Exception
+                        listaErros.Add(New BDExceptions(ex))
+                    End Try
+                Next
             End If
             Return listaErros
 
@@ -185,25 +177,20 @@ Namespace Utilitarios.BulkSqlUAU
         End Function
         Protected Function ExecuteInsertsBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
             If Me.SQLInsert IsNot Nothing Then
-                Parallel.ForEach(Me.SQLInsert, Sub(item As List(Of String))
-                                                   SyncLock listaErros
-                                                   Try
-                                                       ' item(0) is the header and the rest are value
-                                                       ' tuples; joined with commas they form one multi-row
-                                                       ' INSERT per batch. RemoveAt works on a copy, so
-                                                       ' the stored batch keeps its header.
-                                                       Dim sintaxeExecute = item(0)
-                                                       Dim valores = New List(Of String)(item)
-                                                       valores.RemoveAt(0)
-                                                       sintaxeExecute += String.Join(",", valores.ToArray)
-                                                       Me.Conexao.Execute(sintaxeExecute)
-                                                   Catch ex As SqlException
-                                                       listaErros.Add(New BDExceptions(ex))
-                                                   Catch ex As Exception
-                                                       listaErros.Add(New BDExceptions(ex))
-                                                   End Try
-                                                   End SyncLock
-                                               End Sub)
+                For Each item As List(Of String) In Me.SQLInsert
+                    Try
+                        ' item(0) is the header and the rest are value tuples; joined with commas
+                        ' they form one multi-row INSERT per batch. The stored batch is left as it
+                        ' is, header included.
+                        Dim sintaxeExecute = item(0)
+                        sintaxeExecute += String.Join(",", item.Skip(1).ToArray)
+                        Me.Conexao.Execute(sintaxeExecute)
+                    Catch ex As SqlException
+                        listaErros.Add(New BDExceptions(ex))
+                    Catch ex As Exception
+                        listaErros.Add(New BDExceptions(ex))
+                    End Try
+                Next
             End If
             Return listaErros
 
