@@ -234,16 +234,14 @@ Public Class ArquivoExcel
             Dim colunasLidas As New List(Of Integer)
             For c As Integer = 1 To colunas
                 x = plan.Cells(1, c).Text
-                ' A header text that already exists is not added again. colunas shrinks by one
-                ' instead, and the data loop reads only the sheet columns kept in colunasLidas.
+                ' A header text that already exists is not added again, and the data loop reads
+                ' only the sheet columns kept in colunasLidas.
                 If dt.Columns.IndexOf(x) = -1 Then
                     dt.Columns.Add(x)
                     colunasLidas.Add(c)
                     ' Data starts at row 2 as soon as any header column was created. With no
                     ' columns, the loop would start at row 1.
                     linhaInicial = 2
-                Else
-                    colunas = colunas - 1
                 End If
             Next
 
@@ -251,7 +249,7 @@ Public Class ArquivoExcel
 
                 Dim dr As DataRow = dt.NewRow
                 ' Each table column is filled from the sheet column its header came from.
-                For coluna As Integer = 0 To colunas - 1
+                For coluna As Integer = 0 To colunasLidas.Count - 1
                     dr(coluna) = plan.Cells(l, colunasLidas(coluna)).Text
                 Next
 
