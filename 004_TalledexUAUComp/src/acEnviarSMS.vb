@@ -11,6 +11,8 @@ Public Class acEnviarSMS
     ''' </summary>
     Private Dt As New DataTable("tblMensagem")
 
+    Private Const MsgConfiguracaoSMSVazia As String = "As configurações de envio de SMS estão vazias. Verifique as configurações no menu Configuração, aba SMS do Gerenciador InfoUau."
+
 #Region " ATRIBUTOS DA CLASSE "
 
     Private _InfoSMS As New InfoUAUSMSInfo
@@ -88,7 +90,7 @@ Public Class acEnviarSMS
 
             If (IsNothing(cfg)) Then
                 retorno.TipoMsg = Enumeradores.TipoMensagem.Erro
-                retorno.Descricao = "As configurações de envio de SMS estão vazias. Verifique as configurações no menu Configuração, aba SMS do Gerenciador InfoUau."
+                retorno.Descricao = MsgConfiguracaoSMSVazia
                 Mensagens.Add(retorno)
                 Return Mensagens
 
@@ -199,9 +201,8 @@ Public Class acEnviarSMS
             ' for sending.
             Dim cfg = ObterConfiguracaoSMS()
             If IsNothing(cfg) Then
-                Dim msgConfigVazia As String = "As configurações de envio de SMS estão vazias. Verifique as configurações no menu Configuração, aba SMS do Gerenciador InfoUau."
-                logAgend.AdicionarItem(EnumStatusEvento.Alerta, msgConfigVazia)
-                logAgend.AdicionarEvento(EnumStatusEvento.Alerta, msgConfigVazia, "SMS")
+                logAgend.AdicionarItem(EnumStatusEvento.Alerta, MsgConfiguracaoSMSVazia)
+                logAgend.AdicionarEvento(EnumStatusEvento.Alerta, MsgConfiguracaoSMSVazia, "SMS")
                 logAgend.FinalizandoExecucao(EnumStatusEvento.OK, "SMS")
                 Exit Sub
             End If
