@@ -259,7 +259,6 @@ Public Class RotinasMath
     Public Function DataTipoVenc(ByVal lngDt As Integer, ByVal strTVenc As String, ByRef intPvez As Integer, Optional ByVal bytTipo As Byte = 0,
                                      Optional ByVal intCodEmp As Integer = 0, Optional ByVal strCodObr As String = "",
                                      Optional ByRef bytProrrAntec As Byte = 0, Optional ByVal oTVenc As TipoVencInfo = Nothing, Optional ByVal blnInfo As Boolean = False) As Integer
-        Dim intPos As Integer
         Dim oTV As New TipoVencInfo
         Try
             If oGerTipoVenc Is Nothing Then
@@ -272,8 +271,7 @@ Public Class RotinasMath
             If blnInfo Then
                 oTV = oTVenc
             Else
-                intPos = If(GlobaisParcelas.ListaTvenc.ContainsKey(strTVenc), 0, -1)
-                If intPos = -1 Then
+                If Not GlobaisParcelas.ListaTvenc.ContainsKey(strTVenc) Then
                     Throw New Exception("Não foi possível localizar o Tipo de Vencimento: " & strTVenc)
                 End If
                 oTV = GlobaisParcelas.ListaTvenc.Item(strTVenc)
