@@ -126,7 +126,7 @@ Public Class CancelarEntrega
             Dim resultadoExecucao = New ResultadoExecucao()
             Dim gerAcompEntrega As New GerAcompEntrega()
             Dim msgVerificacoes As New StringBuilder
-            Dim processosRemocao As New StringBuilder
+            Dim processosRemocao As New List(Of ItemEntregaCancelar)
 
             resultadoExecucao.Sucesso = True
 
@@ -134,14 +134,10 @@ Public Class CancelarEntrega
             If _antecipado = False Then
 
                 For Each processo In _listaItensCancelar
-                    ' The position is taken before any removal, so it refers to the list as it was
-                    ' when the loop started.
-                    Dim indexProcesso = "|" & CStr(_listaItensCancelar.IndexOf(processo)) & "|"
-
                     ' Only document types 0 and 2 and the four TipoProcesso values can be
                     ' cancelled here. Any other type is dropped without a message.
                     If Not (processo.tipoProcesso = 0 Or processo.tipoProcesso = 2 Or processo.tipoProcesso = TipoProcesso.SemEstoque Or processo.tipoProcesso = TipoProcesso.Patrimonio Or processo.tipoProcesso = TipoProcesso.OrdemDeServico Or processo.tipoProcesso = TipoProcesso.Transporte) Then
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -151,7 +147,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -159,7 +155,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -169,7 +165,7 @@ Public Class CancelarEntrega
                     ' every other type it does.
                     If resultadoExecucao.Sucesso = False And processo.tipoProcesso <> TipoProcesso.OrdemDeServico Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -177,7 +173,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -185,7 +181,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -193,7 +189,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -201,7 +197,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -212,7 +208,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -220,7 +216,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -228,7 +224,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -236,7 +232,7 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
 
@@ -244,14 +240,12 @@ Public Class CancelarEntrega
 
                     If resultadoExecucao.Sucesso = False Then
                         msgVerificacoes.Append(resultadoExecucao.Mensagem + "" + vbNewLine + "" + vbNewLine)
-                        processosRemocao.Append(CStr(indexProcesso))
+                        processosRemocao.Add(processo)
                         Continue For
                     End If
                 Next
-                If processosRemocao.ToString <> "" Then
-                    ' RemoveAll moves items while it runs, so positions are read from a copy.
-                    Dim listaOriginal As New List(Of ItemEntregaCancelar)(_listaItensCancelar)
-                    _listaItensCancelar.RemoveAll(Function(processo) processosRemocao.ToString.Contains("|" & CStr(listaOriginal.IndexOf(processo)) & "|"))
+                If processosRemocao.Count > 0 Then
+                    _listaItensCancelar.RemoveAll(Function(processo) processosRemocao.Contains(processo))
                 End If
             Else
 
