@@ -405,7 +405,6 @@ Partial Public Class GerAcompEntrega
                                 Dados_Proc.TipoDoc_Proc,
                                 CASE COALESCE(Parc_Proc.TipoChq_Proc, '')
                                     WHEN '' THEN trib.TipoEmissao_tri
-                                    WHEN NULL THEN trib.TipoEmissao_tri
                                     ELSE Parc_Proc.TipoChq_Proc
                                 END AS TipoChq_Proc,
                                 Dados_Proc.CodForn_Proc,
