@@ -302,7 +302,7 @@ Partial Public Class GerAcompEntrega
     ''' </summary>
     Public Function AtualizarPatrimonio(processoNovo As Integer, item As Repositorio.Itens_ProcInfo, ByRef qtdeAcompanhada As Integer, acompRestante As Boolean, casaDecPreco As Integer, usuario As String, precoNovo As Double) As Comp.ResultadoExecucao
 
-        Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
+        Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao With {.Sucesso = True}
         Dim listaPatrimonio As New List(Of Repositorio.PatrimonioInfo)
         Dim gerPatrim As New Comp.GerPatrimonio
 
@@ -338,8 +338,8 @@ Partial Public Class GerAcompEntrega
             End If
 
             'Caso seja obra própria os patrimônios gerados ficarão disponíveis, ou seja, status = 1
-            ' When records had to be deleted above, a failed deletion keeps the result failed.
-            resultado.Sucesso = AtualizarStatusPatrimonio(item.Empresa_item, item.ObraProc_Item, item.NumProc_Item, 1, item.CodInsProc_Item, precoNovo) And (qtdeAcompanhada >= item.QtdeProc_Item Or resultado.Sucesso)
+            ' A failed deletion above keeps the result failed.
+            resultado.Sucesso = AtualizarStatusPatrimonio(item.Empresa_item, item.ObraProc_Item, item.NumProc_Item, 1, item.CodInsProc_Item, precoNovo) And resultado.Sucesso
 
             ' A depreciation record is written only for assets that carry a depreciation code.
             If listaPatrimonio.Count > 0 Then
