@@ -554,13 +554,8 @@ Partial Public Class GerAcompEntrega
     Public Function retornaConteudoXML(CaminhoArquivo As String) As String
 
         Try
-            Dim arquivo As System.IO.StreamReader
-
             ' The file is decoded as UTF-8 whatever the encoding its XML declaration states.
-            arquivo = New System.IO.StreamReader(CaminhoArquivo, System.Text.Encoding.UTF8)
-            Using arquivo
-                Return arquivo.ReadToEnd.ToString
-            End Using
+            Return System.IO.File.ReadAllText(CaminhoArquivo, System.Text.Encoding.UTF8)
 
         Catch ex As Exception
             Throw
