@@ -1883,12 +1883,12 @@ String.Format("SELECT Cod_ins
             Throw
         End Try
     End Sub
-    Private Sub MontarListaCompInsEmAcordoCorporativo(Optional NumAcordo As Integer = 0)
+    Private Sub MontarListaCompInsEmAcordoCorporativo()
         Dim rec As UAUADODB.Recordset
         Try
             _listaCompInsEmAcordoCorporativo.Clear()
 
-            rec = ConsultarInsumosEmAcordoCorporativoPorAcordo(NumAcordo).UAURecordset
+            rec = ConsultarInsumosEmAcordoCorporativoPorAcordo(0).UAURecordset
             While Not rec.EOF
                 _listaCompInsEmAcordoCorporativo.Add(New CompInsEmAcordoCorporativo() With {.compIns = rec.Fields("CodInsumo").Value,
                                                                                              .UFDoAcordo = rec.Fields("UFEntrega").Value,
