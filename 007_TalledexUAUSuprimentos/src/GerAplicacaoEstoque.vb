@@ -223,7 +223,7 @@ Public Class GerAplicacaoEstoque
                                     vbTab & "                              AND NumProc_sai = {2}" & vbCrLf & _
                                     vbTab & "                              AND status_ireq = 0" & vbCrLf & _
                                     vbTab & "                              AND Ins_sai = '{3}'" & vbCrLf & _
-                                    vbTab & "                        GROUP BY ItensRequisicoes.MesPl_ireq) AS TAB", empresa, obra, processo, insumo)
+                                    vbTab & "                        GROUP BY ItensRequisicoes.MesPl_ireq) AS TAB", empresa, Replace(obra, "'", "''"), processo, Replace(insumo, "'", "''"))
 
             rs = bus.LoadSqlRecordset(strSql)
 
@@ -264,7 +264,7 @@ Public Class GerAplicacaoEstoque
             requisicao.Emergencial = False
             requisicao.CodigoResponsavel = CodigoResponsavel
             requisicao.Responsavel = NomeResponsavel
-            requisicao.Observacao = ""
+            requisicao.Observacao = Observacao
             requisicao.Personalizacao = CodigoPersonalizacao
             requisicao.PersonalizacaoDescricao = DescricaoPersonalizacao
 
@@ -354,6 +354,7 @@ Public Class GerAplicacaoEstoque
 
             For Each itemRequisicao In requisicao.ItensRequisicao
                 itensVinculos = vinculos.FindAll(Function(x) x.CodigoInsumoVinculado = itemRequisicao.Insumo)
+                itensVinculos.ForEach(Sub(v) v.CodigoItem = itemRequisicao.NumeroItem)
                 itemRequisicao.Vinculos = itensVinculos
             Next
 
@@ -542,6 +543,10 @@ Public Class GerAplicacaoEstoque
                         ' aqui existe um loop de criação de saída/requisição para a quantidade de SIs selecionada para aquele item de insumo na Tela de itens de saídas
 
                         controle += 1
+
+                        If resultado.Sucesso = False Then
+                            Return resultado
+                        End If
 
                     Next
 
@@ -814,9 +819,9 @@ Public Class GerAplicacaoEstoque
                                     resultado.AddMensagem(" Preço: " + UAUObras.FormatarQtdeValor(MetodosGerais.Dbl(repAux.GetColumn("ValPrecoUnit_Est")), configProc.Preco))
                                     resultado.AddMensagem(" Total: " + UAUObras.FormatarQtdeValor(totalAplicadoItem * repAux.GetColumn("ValPrecoUnit_Est"), configProc.Preco))
                                     resultado.AddMensagem("ESTOQUE ATUALIZADO: " & repAux.GetColumn("Qtde_est"))
-                                    resultado.AddMensagem(" Qtde.: " + UAUObras.FormatarQtdeValor(MetodosGerais.Dbl(repAux.GetColumn("Qtde")), configProc.Quantidade))
+                                    resultado.AddMensagem(" Qtde.: " + UAUObras.FormatarQtdeValor(MetodosGerais.Dbl(rep.GetColumn("Qtde")), configProc.Quantidade))
                                     resultado.AddMensagem(" Preço: " + UAUObras.FormatarQtdeValor(MetodosGerais.Dbl(repAux.GetColumn("ValPrecoUnit_Est")), configProc.Preco))
-                                    resultado.AddMensagem(" Total: " + UAUObras.FormatarQtdeValor(repAux.GetColumn("Qtde") * repAux.GetColumn("ValPrecoUnit_Est"), configProc.Preco))
+                                    resultado.AddMensagem(" Total: " + UAUObras.FormatarQtdeValor(rep.GetColumn("Qtde") * repAux.GetColumn("ValPrecoUnit_Est"), configProc.Preco))
 
                                     Return resultado
 
@@ -1011,7 +1016,7 @@ Public Class GerAplicacaoEstoque
             If CDbl(valorConfig.ConsultarConfigGerais(vapChaveConfig, "WObrigPessMat", "0")) = 1 Then
                 If String.IsNullOrEmpty(requisicao.Responsavel) Then
                     resultado.Sucesso = False
-                    resultado.AddMensagem("")
+                    resultado.AddMensagem("Informe o responsável pela requisição.")
                     Return resultado
                 End If
             End If
@@ -1509,6 +1514,10 @@ Public Class GerAplicacaoEstoque
         Dim rsLocEst As New Repositorio.FEstoque
         Dim strLocal As String
 
+        strObraItem = If(strObraItem, "").Replace("'", "''")
+        strItemEst = If(strItemEst, "").Replace("'", "''")
+        strUnidade = If(strUnidade, "").Replace("'", "''")
+
         strSql = "SELECT codlocarm_locest" &
         "   FROM FEstoque " &
         " INNER JOIN LocalInsEstoque" &
@@ -1642,7 +1651,7 @@ Public Class GerAplicacaoEstoque
 
         If strCategoria <> "" Then
             strSql = strSql +
-                "   LEFT JOIN InsumosGeral ON  itemprocsi.InsumoPL_itsi = InsumosGeral.Cod_ins"
+                "   INNER JOIN InsumosGeral ON  itemprocsi.InsumoPL_itsi = InsumosGeral.Cod_ins AND InsumosGeral.Categ_ins IN ('" & strCategoria & "')"
         End If
 
         strSql = strSql &
