@@ -53,7 +53,7 @@ Public Class GerCotacao : Implements IOtimizadorMelhorCompra
 
                 'Monta Parcelas
                 listaParcelas = MontarListaParcelasCotacao(empresa, numCotacao, codFornecedor, simulacao)
-                dtPrimeiraParcela = listaParcelas.First.Dtvenc_parc
+                If listaParcelas.Count > 0 Then dtPrimeiraParcela = listaParcelas.First.Dtvenc_parc
 
                 If (.EfetPgtoParc_cfc = 1 Or .EfetPgtoParc_cfc = 3) Then
                     'Efetua o cálculo para novo valor total da cotação.
@@ -339,7 +339,7 @@ Public Class GerCotacao : Implements IOtimizadorMelhorCompra
             Dim txtObsPgto As String
             Dim ger_TipoVencimento As New Comp.GerTipoVencimento
             txtObsPgto = If(qtdParcelas = 0, "", qtdParcelas.ToString & " parcela(s) ")
-            If qtdParcelas > 1 And intervaloParcelas > 1 Then
+            If qtdParcelas > 1 And intervaloParcelas > 0 Then
                 txtObsPgto &= IIf(intervaloParcelas = 0, "", "com " & intervaloParcelas.ToString & " dia(s) de intervalo entre elas ")
             End If
 
