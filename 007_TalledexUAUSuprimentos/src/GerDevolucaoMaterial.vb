@@ -439,6 +439,8 @@ Public Class GerDevolucaoMaterial
                      WHERE Empresa_proc = {0} AND Obra_Proc = '{1}' AND Num_Proc = {2} ",
                  empresa, obra, numProcesso)
 
+            dadosProc.loadDefaultView(sql)
+
             resultado.Sucesso = dadosProc.RowCount = 0
 
             Return resultado
