@@ -375,13 +375,14 @@ Public Class AntecipacaoCusto
                                 ' Zeroing qtdeProcituraAplicar inside the body ends this loop
                                 ' after one pass, so only the first approved SI record of each row
                                 ' is moved out of its month.
+                                lMesDestino.Clear()
                                 Do While Not CpSiSaida1.DefaultView.EOF And Dec(qtdeProcituraAplicar) > 0
                                     achou = False
                                     result = UAUAlmox.VerificaProcessoAdContrato(empresa, obra, numeroProc, insumoProc, tipoAplic, mesDestino, achou, True)
                                     ' A failure only stops the run when a match was found and the
                                     ' source month equals the destination month. Otherwise result
                                     ' is replaced by later calls.
-                                    If result.Sucesso = False And achou And Format(tipoAplic, "MM/YYYY") = Format(mesDestino, "MM/YYYY") Then
+                                    If result.Sucesso = False And achou And Format(CDate(tipoAplic), "MM/yyyy") = Format(mesDestino, "MM/yyyy") Then
                                         Return result
                                     End If
 
@@ -561,7 +562,7 @@ Public Class AntecipacaoCusto
                                                     ' FEstoque5 keeps this divisor non-zero.
                                                     newQtdeAAplicar = Dec(qtdeAplicarMes) / qtdePlanejadaMes
                                                     validaDados = ObrasUtilitarios.UAUObras.ConsultarInsumosPL(ObrasAplicacao.ENUM_TABINSUMOPL.EnumCompIns, empresa,
-                                                                                                               obra, FMesDestino.InsumoPl_itsi, "01/" & mesDestino,
+                                                                                                               obra, FMesDestino.InsumoPl_itsi, mesDestino,
                                                                                                                FMesDestino.Item_itsi, FMesDestino.Comp_itsi,
                                                                                                                FMesDestino.Prod_itsi, FMesDestino.Contrato_itsi,
                                                                                                                "Preco_cins", "", "", "", False, False, False, False,
@@ -698,7 +699,7 @@ Public Class AntecipacaoCusto
                     ElseIf iteracao = 2 Then
                         'desconsidera o percentual de saída no mês corrente  para fazer a análise do percentual de saída no último mês
                         percSaidaNovoMes = tempQtde1
-                    ElseIf iteracao = 3 And podeSairSaidaAnterior = False Then
+                    ElseIf iteracao = 3 Then
                         result.AddMensagem("Não será possivel realizar à aplicação do material abaixo, pois não existe custo suficiente para antecipar ou postecipar para o mês " & mesDestino & ".")
                         result.AddMensagem("Empresa: " & empresa)
                         result.AddMensagem("Obra: " & obra)
