@@ -78,7 +78,7 @@ Public Class EstoqueSI
            Replace(strObraItem, "'", "''"), lngEmp, Replace(strItemEst, "'", "''"))
 
             strSQL = String.Format("SELECT cod_ins, descr_ins, comp_itsi, descr_comp, item_itsi, contrato_itsi, prod_itsi, descricao_ppl, ins_est, unidProc_item, numproc_itsi, numest_est, SUM(qtde_estsaldo) AS qtde_estsaldo FROM ( 
-                           SELECT CASE Insumos.Cod_ins, COALESCE(Insumos.descr_ins, 'Insumo Inexistente') AS Descr_Ins, ItemProcSI.comp_itsi, descr_comp, 
+                           SELECT Insumos.Cod_ins, COALESCE(Insumos.descr_ins, 'Insumo Inexistente') AS Descr_Ins, ItemProcSI.comp_itsi, descr_comp, 
                            ItemProcSI.item_itsi, ItemProcSI.contrato_itsi, ItemProcSI.prod_itsi, COALESCE(descricao_ppl, 'Indireto') descricao_ppl,Festoque.ins_est, Itens_Proc.unidproc_item,
                            CAST(  
                                 CASE Insumos.G1G2_ins 
@@ -92,9 +92,7 @@ Public Class EstoqueSI
                                 End End 
                              AS NUMERIC(30, 18)) qtde_estsaldo ", Str(decSaldoItem), Str(decSaldoItem))
 
-            If blnSelecionarProc Then
-                strSQL = strSQL & ", ItemProcSi.numproc_itsi, COALESCE(numest_est, 0) numest_est"
-            End If
+            strSQL = strSQL & ", ItemProcSi.numproc_itsi, COALESCE(numest_est, 0) numest_est "
             strSQL = strSQL & "From FEstoque 
                          INNER JOIN ItemProcSi 
                               ON  ItemProcSI.Empresa_itsi = FEstoque.Empresa_est 
@@ -147,7 +145,7 @@ Public Class EstoqueSI
                               AND LocalInsEstoque.CodUn_LocEst = Itens_Proc.UnidProc_item "
             End If
             If strCategoria <> "" Then
-                strSQL = strSQL & " LEFT JOIN InsumosGeral ON  itemprocsi.InsumoPL_itsi = InsumosGeral.Cod_ins"
+                strSQL = strSQL & " INNER JOIN InsumosGeral ON  itemprocsi.InsumoPL_itsi = InsumosGeral.Cod_ins AND InsumosGeral.Categ_ins IN (" & strCategoria & ")"
             End If
             strSQL = strSQL &
                 "
@@ -244,7 +242,9 @@ Public Class EstoqueSI
 
             If blnSelecionarProc Then
                 strSQL = strSQL & " where qtde_estsaldo > 0.000001 "
-                strSQL = strSQL & " Group BY cod_ins, descr_ins, comp_itsi, descr_comp, item_itsi, contrato_itsi, prod_itsi, descricao_ppl, ins_est, unidProc_item, numproc_itsi, numest_est "
+            End If
+            strSQL = strSQL & " Group BY cod_ins, descr_ins, comp_itsi, descr_comp, item_itsi, contrato_itsi, prod_itsi, descricao_ppl, ins_est, unidProc_item, numproc_itsi, numest_est "
+            If blnSelecionarProc Then
                 strSQL = strSQL & " ORDER BY INS_EST, COD_INS, NUMPROC_ITSI "
             End If
 
