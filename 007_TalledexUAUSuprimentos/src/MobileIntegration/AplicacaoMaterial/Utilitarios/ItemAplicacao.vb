@@ -190,6 +190,8 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                 gerenciadorSaida.limparListaSiSaidaParaAjuste()
 
+                While Not rs.EOF
+
                 'Montar SISaida para aplicar tirando a diferença de preço
                 decTotalProc = rs.Fields("SubTotal_item2").Value * IIf(decQtdAplic > 0, decQtdAplic, UAU.Comp.MetodosGerais.Dec(rs.Fields("QtdeEst").Value))
 
@@ -252,7 +254,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                             ' remainder. For example, with 100.00 approved, 75.00 applied and
                             ' 25.50 now, the value becomes 25.00.
                             If (UAU.Comp.MetodosGerais.Dbl(rsSiSaida.Fields("TotalAplic").Value) + decTotalProc) > dblTotal Or
-                       (dblTotal - (UAU.Comp.MetodosGerais.Dbl(rsSiSaida.Fields("TotalAplic").Value) + decTotalProc)) = 0.01 Then
+                       Math.Round(dblTotal - (UAU.Comp.MetodosGerais.Dbl(rsSiSaida.Fields("TotalAplic").Value) + decTotalProc), 2) = 0.01 Then
                                 decTotalProc = UAU.Comp.MetodosGerais.Dec(decTotalProc + (dblTotal - (UAU.Comp.MetodosGerais.Dbl(rsSiSaida.Fields("TotalAplic").Value) + decTotalProc)))
                             End If
                         End If
@@ -297,9 +299,8 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                 End If
 
-                ' One SiSaida row is inserted per exit/approval-item row, all with the quantity,
-                ' price and difference computed above.
-                While Not rs.EOF
+                ' One SiSaida row is inserted per exit/approval-item row, with the quantity,
+                ' price and difference computed above for that row.
 
                     strSaidaItem = rs.Fields("InsumoProc_itsi").Value
 
@@ -389,7 +390,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                                              " * (QtdeSaida_sisai / " & Str(UAU.Comp.MetodosGerais.Dec(rsSaida.Fields("Qtde_sai").Value)) & ")), " & _
                                         "Preco_sisai = (QtdeSaida_sisai + (" & Str(UAU.Comp.MetodosGerais.Dec(rs.Fields("QtdeSai").Value)) & _
                                                                          " * (QtdeSaida_sisai / " & Str(UAU.Comp.MetodosGerais.Dec(rsSaida.Fields("Qtde_sai").Value)) & "))" & _
-                                                                         ")) * " & Str(UAU.Comp.MetodosGerais.Dec(rsSaida.Fields("ValPrecoUnit_sai").Value)) & _
+                                                                         ") * " & Str(UAU.Comp.MetodosGerais.Dec(rsSaida.Fields("ValPrecoUnit_sai").Value)) & _
                                   " FROM SiSaida" & _
                                  " WHERE Empresa_sisai = " & lngEmpresa & _
                                   " AND NumSai_sisai = " & rs.Fields("NumSai_sisai").Value & _
