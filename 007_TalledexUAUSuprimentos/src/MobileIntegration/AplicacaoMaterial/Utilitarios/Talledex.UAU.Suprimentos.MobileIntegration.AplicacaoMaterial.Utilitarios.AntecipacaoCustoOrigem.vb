@@ -132,11 +132,11 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                         "AND NumProc_item = NumProc_itsi " &
                         "AND CodInsProc_item = InsumoProc_itsi " &
                       " WHERE Empresa_itsi = " & empresa &
-                        "     AND Obra_itsi = '" & strObra & "'" &
+                        "     AND Obra_itsi = '" & strObra.Replace("'", "''") & "'" &
                         "     AND NumProc_itsi = " & numProc &
-                        "     AND InsumoProc_itsi = '" & strInsumoProc & "'" & vbCrLf
+                        "     AND InsumoProc_itsi = '" & strInsumoProc.Replace("'", "''") & "'" & vbCrLf
                 If blnApontSI Then
-                    strAux = strAux & " AND Item_itsi = '" & strItem & "'  AND Prod_itsi = " & produto & "  AND Contrato_itsi = " & contrato & "  AND Comp_itsi = '" & strCompPl & "'  AND InsumoPL_itsi = '" & strInsumoPL & "'"
+                    strAux = strAux & " AND Item_itsi = '" & strItem.Replace("'", "''") & "'  AND Prod_itsi = " & produto & "  AND Contrato_itsi = " & contrato & "  AND Comp_itsi = '" & strCompPl.Replace("'", "''") & "'  AND InsumoPL_itsi = '" & strInsumoPL.Replace("'", "''") & "'"
                 End If
 
                 strAux = strAux & " GROUP BY QtdeProc_Item, ValUnitProc_Item, G1G2_ins, ValDiferenca_Item , SubTotal_Item ,Total_Item"
@@ -173,18 +173,18 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                 "           AND SAIDA.Obra_sai = SISAIDA.Obra_sisai " &
                                 "           AND SAIDA.NumSai_sai = SISAIDA.NumSai_sisai" &
                                 "          WHERE Empresa_sisai = " & empresa &
-                                "           AND  Obra_sisai   = '" & strObra & "'" &
-                                "           AND SiSaida.InsumoProc_sisai  = '" & strInsumoProc & "'" &
-                                "           AND SiSaida.Item_sisai = '" & strItem & "'" &
+                                "           AND  Obra_sisai   = '" & strObra.Replace("'", "''") & "'" &
+                                "           AND SiSaida.InsumoProc_sisai  = '" & strInsumoProc.Replace("'", "''") & "'" &
+                                "           AND SiSaida.Item_sisai = '" & strItem.Replace("'", "''") & "'" &
                                 "           AND sisaida.Prod_sisai = " & produto & vbCrLf &
                                 "           AND sisaida.Contrato_sisai = " & contrato &
-                                "           AND sisaida.Comp_sisai = '" & strCompPl & "'" &
-                                "           AND sisaida.InsumoPL_sisai = '" & strInsumoPL & "'" &
+                                "           AND sisaida.Comp_sisai = '" & strCompPl.Replace("'", "''") & "'" &
+                                "           AND sisaida.InsumoPL_sisai = '" & strInsumoPL.Replace("'", "''") & "'" &
                                 "           AND sisaida.NumProc_sisai = " & numProc &
                                 "      GROUP BY PLMes_sisai ) AS TABELA"
                     rsCalculo = repFEstoque.LoadSqlRecordset(strAux, Nothing, CommandTypeEnum.adCmdStoredProc)
                     If Not rsCalculo.EOF Then
-                        If (Dbl(rsCalculo.Fields("TotalAplic").Value) + qtdeAAplic) > dPrecoSi Or dPrecoSi - (Dbl(rsCalculo.Fields("TotalAplic").Value) + qtdeAAplic) = 0.01 Then
+                        If (Dbl(rsCalculo.Fields("TotalAplic").Value) + qtdeAAplic) > dPrecoSi Or Math.Round(dPrecoSi - (Dbl(rsCalculo.Fields("TotalAplic").Value) + qtdeAAplic), 2) = 0.01 Then
                             qtdeAAplic = Dec(Format((qtdeAAplic + (dPrecoSi - (Dbl(rsCalculo.Fields("TotalAplic").Value) + qtdeAAplic))), FormatoCasas))
                         End If
                     End If
@@ -209,18 +209,18 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 End If
 
                 strAux = strAux & " WHERE Empresa_sai = " & empresa & vbCrLf &
-                            "    AND Obra_sai = '" & strObra & "'" & vbCrLf &
+                            "    AND Obra_sai = '" & strObra.Replace("'", "''") & "'" & vbCrLf &
                             "    AND NumProc_sai =  " & numProc & vbCrLf &
-                            "    AND Ins_sai = '" & strInsumoProc & "'" & vbCrLf &
+                            "    AND Ins_sai = '" & strInsumoProc.Replace("'", "''") & "'" & vbCrLf &
                             "    AND ControlaEst_sai = 1 " & vbCrLf
 
                 If blnApontSI Then
-                    sqlJoinEst = " AND SiSaida.InsumoProc_sisai  = '" & strInsumoProc & "'" & vbCrLf &
-                                " AND SiSaida.Item_sisai = '" & strItem & "'" & vbCrLf &
+                    sqlJoinEst = " AND SiSaida.InsumoProc_sisai  = '" & strInsumoProc.Replace("'", "''") & "'" & vbCrLf &
+                                " AND SiSaida.Item_sisai = '" & strItem.Replace("'", "''") & "'" & vbCrLf &
                                 " AND sisaida.Prod_sisai = " & produto & vbCrLf &
                                 " AND sisaida.Contrato_sisai = " & contrato & vbCrLf &
-                                " AND sisaida.Comp_sisai = '" & strCompPl & "'" & vbCrLf &
-                                " AND sisaida.InsumoPL_sisai = '" & strInsumoPL & "'" & vbCrLf &
+                                " AND sisaida.Comp_sisai = '" & strCompPl.Replace("'", "''") & "'" & vbCrLf &
+                                " AND sisaida.InsumoPL_sisai = '" & strInsumoPL.Replace("'", "''") & "'" & vbCrLf &
                                 " AND sisaida.NumProc_sisai = " & numProc & vbCrLf
                 End If
 
@@ -252,9 +252,9 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                 "    AND Saida.NumSai_sai = ItensRequisicoes.NumEst_ireq " & vbCrLf &
                                  sqlComplementarEstoque
                     strAux = strAux & " WHERE Empresa_sai = " & empresa & vbCrLf &
-                                    "    AND Obra_sai = '" & strObra & "'" & vbCrLf &
+                                    "    AND Obra_sai = '" & strObra.Replace("'", "''") & "'" & vbCrLf &
                                     "    AND NumProc_sai =  " & numProc & vbCrLf &
-                                    "    AND Ins_sai = '" & strInsumoProc & "'" & vbCrLf &
+                                    "    AND Ins_sai = '" & strInsumoProc.Replace("'", "''") & "'" & vbCrLf &
                                     "    AND ControlaEst_sai = 1  " & vbCrLf &
                                     sqlJoinEst
                     strAux = strAux & "GROUP BY MESPL_IREQ, NumProc_sai, Ins_sai"
@@ -306,9 +306,9 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                          "    AND Saida.NumSai_sai = ItensRequisicoes.NumEst_ireq " & vbCrLf &
                          sqlComplementarEstoque & vbCrLf &
                          " WHERE Empresa_sai = " & empresa & vbCrLf &
-                         "    AND Obra_sai = '" & strObra & "'" & vbCrLf &
+                         "    AND Obra_sai = '" & strObra.Replace("'", "''") & "'" & vbCrLf &
                          "    AND NumProc_sai = " & numProc & vbCrLf &
-                         "    AND Ins_sai = '" & strInsumoProc & "'" & vbCrLf &
+                         "    AND Ins_sai = '" & strInsumoProc.Replace("'", "''") & "'" & vbCrLf &
                          "    AND MesPL_ireq =  " & FormatarDataBD(CDate(strMesDestino), False) & vbCrLf &
                          "    AND ControlaEst_sai = 1 " & vbCrLf &
                          sqlJoinEst & vbCrLf &
@@ -404,7 +404,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                       " LEFT JOIN ConversaoUnid " & vbCrLf &
                                       "     ON Itens_Proc.UnidProc_item = ConversaoUnid.UnidPL_cu " & vbCrLf &
                                       "     AND Insumos.Unid_Ins = ConversaoUnid.UnidConvertida_cu " & vbCrLf &
-                                      " WHERE Empresa_itsi = " & empresa & "     AND Obra_itsi = '" & strObra & "'     AND NumProc_itsi = " & numProc & "     AND InsumoProc_itsi = '" & strInsumoProc & "'" & vbCrLf
+                                      " WHERE Empresa_itsi = " & empresa & "     AND Obra_itsi = '" & strObra.Replace("'", "''") & "'     AND NumProc_itsi = " & numProc & "     AND InsumoProc_itsi = '" & strInsumoProc.Replace("'", "''") & "'" & vbCrLf
                     If TelaManutDataProrrogParcela = TelaManutDataProrrogParcela.ContasAPagar Then
                         strAux = strAux & "     AND PlMes_itsi = " & FormatarDataBD(CDate(strMesOrigem), False) & vbCrLf
                     Else
@@ -418,7 +418,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     strAux = strAux & "  AND NOT EXISTS (                    SELECT *                    From  Volta                    Where Empresa_vo = Empresa_item                    AND   Obra_vo = ObraProc_item                    AND   Mes_vo = ItemProcSi.PLMes_itsi                    AND   Status_vo = 1) " & vbCrLf
 
                     If blnApontSI Then
-                        strAux = strAux & " AND Item_itsi = '" & strItem & "'  AND Prod_itsi = " & produto & "  AND Contrato_itsi = " & contrato & "  AND Comp_itsi = '" & strCompPl & "'  AND InsumoPL_itsi = '" & strInsumoPL & "'"
+                        strAux = strAux & " AND Item_itsi = '" & strItem.Replace("'", "''") & "'  AND Prod_itsi = " & produto & "  AND Contrato_itsi = " & contrato & "  AND Comp_itsi = '" & strCompPl.Replace("'", "''") & "'  AND InsumoPL_itsi = '" & strInsumoPL.Replace("'", "''") & "'"
                     End If
 
                     strAux = strAux & "   GROUP BY Itens_Proc.Empresa_item,Itens_Proc.ObraProc_Item, Itens_Proc.NumProc_Item, 
@@ -608,13 +608,13 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                     strAux = "SELECT DISTINCT TipoDoc_proc, CodMed_proc  " & vbCrLf &
                                              " FROM Dados_Proc " & vbCrLf &
                                              " WHERE Empresa_proc = " & empresa & vbCrLf &
-                                             "    AND Obra_proc = '" & strObra & "'" & vbCrLf &
+                                             "    AND Obra_proc = '" & strObra.Replace("'", "''") & "'" & vbCrLf &
                                              "    AND Num_proc = " & numProc & vbCrLf &
                                              " UNION " & vbCrLf &
                                              " SELECT DISTINCT TipoProc_pag, CodMed_pag " & vbCrLf &
                                              " FROM ContasPagas " & vbCrLf &
                                              " WHERE Empresa_pag = " & empresa & vbCrLf &
-                                             "    AND ObraProc_pag = '" & strObra & "'" & vbCrLf &
+                                             "    AND ObraProc_pag = '" & strObra.Replace("'", "''") & "'" & vbCrLf &
                                              "    AND NumProc_pag = " & numProc
 
                                     rsDadosProc = repFEstoque.LoadSqlRecordset(strAux, Nothing, CommandTypeEnum.adCmdStoredProc)
@@ -654,7 +654,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                         resultado = UAUAlmox.VerificaProcessoAdContrato(empresa, strObra, numProc, strInsumoProc, strMesAnt, strMesDestino,
                                                         bitAntecip, True)
                                         If Not resultado.Sucesso And bitAntecip And
-                                           Format(strMesAnt, "MM/YYYY") = Format(strMesDestino, "MM/YYYY") Then
+                                           Format(CDate(strMesAnt), "MM/yyyy") = Format(CDate(strMesDestino), "MM/yyyy") Then
                                             Return resultado
                                         End If
 
@@ -772,8 +772,8 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                 End If
 
                                                 ''Get Contrato/Servicos
-                                                strAux = " SELECT COUNT(*) as Existe FROM ItemProcSI WHERE Empresa_itsi = " & empresa & " AND Obra_itsi = '" & strObra &
-                                                            "' AND NumProc_itsi = " & numProc & " AND InsumoProc_itsi = '" & strInsumoProc & "' AND Contrato_itsi = " & contratoPl &
+                                                strAux = " SELECT COUNT(*) as Existe FROM ItemProcSI WHERE Empresa_itsi = " & empresa & " AND Obra_itsi = '" & strObra.Replace("'", "''") &
+                                                            "' AND NumProc_itsi = " & numProc & " AND InsumoProc_itsi = '" & strInsumoProc.Replace("'", "''") & "' AND Contrato_itsi = " & contratoPl &
                                                             " AND Prod_itsi = " & prodPl & " AND Item_itsi = '" & itemPl &
                                                             "' AND Comp_itsi = '" & compPl & "' AND PlMes_itsi = " & FormatarDataBD(CDate(Trim(strMesDestino)), False) &
                                                             " AND InsumoPL_itsi = '" & insumoPl & "'"
@@ -843,7 +843,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                         End If
                                                         strAux = " UPDATE CompIns" & strAux &
                                                             " WHERE Empresa_cins = " & empresa &
-                                                            " AND Obra_cins = '" & strObra &
+                                                            " AND Obra_cins = '" & strObra.Replace("'", "''") &
                                                             "' AND Comp_cins = '" & compPl &
                                                             "' AND Item_cins = '" & itemPl &
                                                             "' AND Contrato_cins = " & contratoPl &
@@ -865,7 +865,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                         End If
                                                         strAux = " UPDATE CompIns" & strAux &
                                                             " WHERE Empresa_cins = " & empresa &
-                                                            " AND Obra_cins = '" & strObra &
+                                                            " AND Obra_cins = '" & strObra.Replace("'", "''") &
                                                             "' AND Comp_cins = '" & compPl &
                                                             "' AND Item_cins = '" & itemPl &
                                                             "' AND Contrato_cins = " & contratoPl &
@@ -909,8 +909,8 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                 'VErifica qtdex_pls
                                                 strAux = " select " & Str(qtdeFormatada) & " as Tot1, " & Choose(bytG1G2, "Preco_ItSi", "Qtde_ItSi") & " as Tot2 from  ItemProcSi " &
                                                          " WHERE Empresa_ItSi = " & empresa &
-                                                        "    AND Obra_ItSi = '" & strObra & "'" &
-                                                         "    AND InsumoProc_ItSi = '" & strInsumoProc & "'" &
+                                                        "    AND Obra_ItSi = '" & strObra.Replace("'", "''") & "'" &
+                                                         "    AND InsumoProc_ItSi = '" & strInsumoProc.Replace("'", "''") & "'" &
                                                         "    AND Item_ItSi = '" & itemPl & "'" &
                                                         "    AND InsumoPl_ItSi = '" & insumoPl & "'" &
                                                         "    AND Comp_ItSi = '" & compPl & "'" &
@@ -1056,6 +1056,9 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                         End If
 
                         resultado = objGerSiAprov.DistribuirParcelaExcluida(empresa, strObra, numProc, usuario, "", 0)
+                        If resultado.Sucesso = False Then
+                            Return resultado
+                        End If
                     End If
                 End If
 
@@ -1078,7 +1081,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 End If
 
                 If strMensagem = "" Then
-                    strAux = "select * from itemprocsi where empresa_itsi = " & empresa & " and obra_itsi = '" & strObra & "' and numproc_itsi = " & numProc & " and porc_itsi < 0 "
+                    strAux = "select * from itemprocsi where empresa_itsi = " & empresa & " and obra_itsi = '" & strObra.Replace("'", "''") & "' and numproc_itsi = " & numProc & " and porc_itsi < 0 "
                     rsCalculo = repFEstoque.LoadSqlRecordset(strAux, Nothing, CommandTypeEnum.adCmdStoredProc)
                     If Not rsCalculo.EOF Then
                         strMensagem = "Não será possivel realizar à aplicação do material abaixo, pois para o processo foram gerados valores de SI negativos." &
