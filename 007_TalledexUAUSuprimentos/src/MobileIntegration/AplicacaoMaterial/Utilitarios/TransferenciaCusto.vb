@@ -98,7 +98,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     vetItens.Add(lngContrato)
                     blnPrim = False
                 Else
-                    For Each s As String In vetItens
+                    For Each s As String In New ArrayList(vetItens)
                         strSelect = "SELECT * FROM ContratoPL" &
                                     " WHERE Empresa_ContPL = " & lngEmpresa & " AND CodCont_ContPL = " & s
 
@@ -139,6 +139,8 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 For i = 0 To vetItens.Count - 1
 
                     lngNumAd = 0
+                    vetAdSi.Clear()
+                    blnContSim = False
 
                     If dblValorTransf <= 0 Then
                         TransfCustoProcMedicaoEAdiant = True
@@ -418,7 +420,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                             End If
 
                             'verifica se há insert no vetAd para nao duplicar
-                            For k = 1 To vetAd.Count - 1
+                            For k = 0 To vetAd.Count - 1
                                 If InStr(UCase(vetAd(k)), UCase(sqlInsContSi)) = 1 Then
                                     blnT = False
                                     Exit For
@@ -427,7 +429,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                             'verifica se há insert no vetAd para nao duplicar
                             If blnT AndAlso Not VetAdBkp Is Nothing Then
-                                For k = 1 To VetAdBkp.Count - 1
+                                For k = 0 To VetAdBkp.Count - 1
                                     If InStr(UCase(VetAdBkp(k)), UCase(sqlInsContSi)) = 1 Then
                                         blnT = False
                                         Exit For
@@ -473,9 +475,9 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                             ElseIf Not rsAdSI.EOF Then
                                 decNovoValor = CDec(dblQtdTransf - (rsAdSI.Fields("ValorVinc_ContPL").Value - rsAdSI.Fields("ValorAprov_ContPL").Value))
+                            Else
+                                decNovoValor = Dec(dblQtdTransf)
                             End If
-
-                            decNovoValor = Dec(dblQtdTransf)
 
                             decNovoValor = Format(decNovoValor, strFormatoNumerico)
 
