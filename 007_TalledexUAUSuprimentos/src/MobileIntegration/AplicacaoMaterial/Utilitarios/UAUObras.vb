@@ -72,7 +72,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                              FROM DadosProcParam 
                              WHERE Empresa_ProcPar = {0}
                                    AND Obra_ProcPar = '{1}'
-                                   AND NumProc_ProcPar = {2}", empresa, obra, processo)
+                                   AND NumProc_ProcPar = {2}", empresa, Replace(obra, "'", "''"), processo)
 
                 ItemProc.loadDefaultView(query)
 
@@ -352,7 +352,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                             strSql = "SELECT * from CompInsMatriz " &
                                     " WHERE Empresa_cinsM = " & intEmpresa & " AND Obra_cinsM = '" & strObra & "' AND Ins_CinsM = '" & strInsumo & "'"
-                            Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
+                            rsExiste = Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
 
                             ' Verifica se o insumo foi criado na versao anterior e excluí caso exista ************
                             If Not rsExiste.EOF Then
@@ -647,14 +647,14 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 If eTabAtualizar = ENUM_TABSERVICOPL.PlanTotal Or eTabAtualizar = ENUM_TABSERVICOPL.PlanTotalExe Or eTabAtualizar = ENUM_TABSERVICOPL.PlanTotalGe Then
                     ValidarDatasServicoPL(intEmpresa, strObra, strNovaDataIni, "")
                 End If
-                Setpadrao &= " DataIni_plt = '" & Format$(strNovaDataIni, "MM/DD/YYYY") & "',"
+                Setpadrao &= " DataIni_plt = '" & Format$(CDate(strNovaDataIni), "MM/dd/yyyy") & "',"
             End If
 
             If Trim(strNovaDataFim) <> "" Then
                 If eTabAtualizar = ENUM_TABSERVICOPL.PlanTotal Or eTabAtualizar = ENUM_TABSERVICOPL.PlanTotalExe Or eTabAtualizar = ENUM_TABSERVICOPL.PlanTotalGe Then
                     ValidarDatasServicoPL(intEmpresa, strObra, "", strNovaDataFim)
                 End If
-                Setpadrao &= " DataFim_plt = '" & Format$(strNovaDataFim, "MM/DD/YYYY") & "',"
+                Setpadrao &= " DataFim_plt = '" & Format$(CDate(strNovaDataFim), "MM/dd/yyyy") & "',"
             End If
 
             If decNovaQtde > -1 Then
@@ -783,23 +783,23 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     'Trata a data inicial
                     If rs!DtIni_obr.Value & "" <> "" And (Trim(strDataIni) <> "") Then
                         If CDate(rs!DtIni_obr.Value) > CDate(strDataIni) Then
-                            strDataIni = Format(rs!DtIni_obr.Value, "MM/YYYY")
+                            strDataIni = Format(rs!DtIni_obr.Value, "MM/yyyy")
                         End If
                     ElseIf rs!DtIni_obr.Value & "" <> "" And (Trim(strDataIni) = "" Or Trim(strDataIni) = "NULL") Then
-                        strDataIni = Format(rs!DtIni_obr.Value, "MM/YYYY")
+                        strDataIni = Format(rs!DtIni_obr.Value, "MM/yyyy")
                     End If
-                    strDataIni = Format$(strDataIni, "MM/YYYY")
+                    If IsDate(strDataIni) Then strDataIni = Format$(CDate(strDataIni), "MM/yyyy")
                     'Trata a data final
                     If rs!DtFim_obr.Value & "" <> "" And (Trim(strDataFim) <> "") Then
                         If CDate(rs!DtFim_obr.Value) < CDate(strDataFim) Then
-                            strDataFim = CDate("01/" & Format(rs!DtFim_obr.Value, "mm/yyyy")).AddMonths(1).AddDays(-1)
+                            strDataFim = CDate("01/" & Format(rs!DtFim_obr.Value, "MM/yyyy")).AddMonths(1).AddDays(-1)
                         End If
                     ElseIf rs!DtFim_obr.Value & "" <> "" And (Trim(strDataFim) = "" Or Trim(strDataFim) = "NULL") Then
-                        strDataFim = CDate("01/" & Format(rs!DtFim_obr.Value, "mm/yyyy")).AddMonths(1).AddDays(-1)
+                        strDataFim = CDate("01/" & Format(rs!DtFim_obr.Value, "MM/yyyy")).AddMonths(1).AddDays(-1)
 
                     End If
                     'Preenche com o último dia do mês
-                    strDataFim = CDate("01/" & Format$(strDataFim, "mm/yyyy")).AddMonths(1).AddDays(-1)
+                    If IsDate(strDataFim) Then strDataFim = CDate("01/" & Format$(CDate(strDataFim), "MM/yyyy")).AddMonths(1).AddDays(-1)
                 End If
             Catch ex As Exception
                 Throw
@@ -900,7 +900,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
             If Trim(strMes) <> "" Then
                 If Not rsDados.EOF Then
-                    FiltrarRecordSet(rsDados, "ID = " & intID & " AND MesPl = " & strMes)
+                    FiltrarRecordSet(rsDados, "ID = " & intID & " AND MesPl = #" & Format$(CDate(strMes), "MM/dd/yyyy") & "#")
                 End If
 
                 If rsDados.EOF Then
@@ -928,7 +928,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                 While Not rs.EOF
                     If Not rsDados.EOF Then
-                        FiltrarRecordSet(rsDados, "ID = " & intID & " AND MesPl = " & rs!Mes_pls.Value)
+                        FiltrarRecordSet(rsDados, "ID = " & intID & " AND MesPl = #" & Format$(rs!Mes_pls.Value, "MM/dd/yyyy") & "#")
                     End If
 
                     If rsDados.EOF Then
