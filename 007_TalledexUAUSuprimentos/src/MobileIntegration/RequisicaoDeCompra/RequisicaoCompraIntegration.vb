@@ -117,8 +117,11 @@ Namespace MobileIntegration.RequisicaoDeCompra
                 Dim req_agrupada_compra As New RequisicaoCompraAgrupadaDTO
                 req_agrupada_compra.Lista = result
                 If req_agrupada_compra.Lista.Count > 0 Then
-                    req_agrupada_compra.QtdeRequisicoes = req_agrupada_compra.Lista(0).QtdeRequisicoes
-                    req_agrupada_compra.PrecoRequisicoes = CInt(req_agrupada_compra.Lista(0).PrecoRequisicoes)
+                    req_agrupada_compra.QtdeRequisicoes = result.Count
+                    req_agrupada_compra.PrecoRequisicoes = CInt(result.Sum(Function(x) x.TotalRequisicao))
+                End If
+                If Page > 0 AndAlso PageSize > 0 Then
+                    req_agrupada_compra.Lista = result.Skip((Page - 1) * PageSize).Take(PageSize).ToList()
                 End If
 
                 Return req_agrupada_compra
