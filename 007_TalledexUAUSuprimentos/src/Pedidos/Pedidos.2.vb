@@ -196,6 +196,7 @@ Public Class ValidacaoPedido
                         ret.Mensagem = String.Format("O pedido emergencial {0} não pode ser alterado, pois sua data de entrega é menor que o prazo definido no Lead time.", _infoPedido.Cod_ped)
                         Return ret
                     End If
+                    rsItensPed.DefaultView.MoveNext()
                 Next
                 ret.Sucesso = True
                 Return ret
