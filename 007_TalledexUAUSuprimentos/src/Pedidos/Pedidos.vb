@@ -93,16 +93,16 @@ Public Class Pedidos
 
                     AdicionarNaLista(6, "6 - Material emergencial")
 
-                    AdicionarNaLista(6, "9 - Material regularização")
-                    AdicionarNaLista(6, "10 - Material complemento")
+                    AdicionarNaLista(9, "9 - Material regularização")
+                    AdicionarNaLista(10, "10 - Material complemento")
 
                 Case enTipoPedido.eEmergencial
-                    AdicionarNaLista(4, "0 - Material regular")
+                    AdicionarNaLista(0, "0 - Material regular")
 
                     AdicionarNaLista(6, "6 - Material emergencial")
 
                 Case enTipoPedido.eAdiantamento
-                    AdicionarNaLista(4, "0 - Material regular")
+                    AdicionarNaLista(0, "0 - Material regular")
 
                     AdicionarNaLista(1, "1 - Material adiant. contrato")
 
@@ -111,7 +111,7 @@ Public Class Pedidos
                     AdicionarNaLista(6, "6 - Material emergencial")
 
                 Case enTipoPedido.ePatrimonio
-                    AdicionarNaLista(4, "0 - Material regular")
+                    AdicionarNaLista(0, "0 - Material regular")
 
                     AdicionarNaLista(3, "3 - Patrimônio")
 
@@ -120,22 +120,22 @@ Public Class Pedidos
                     AdicionarNaLista(6, "6 - Material emergencial")
 
                 Case enTipoPedido.eRegularizacao
-                    AdicionarNaLista(4, "0 - Material regular")
+                    AdicionarNaLista(0, "0 - Material regular")
 
                     AdicionarNaLista(4, "4 - Material contrato")
 
                     AdicionarNaLista(6, "6 - Material emergencial")
-                    AdicionarNaLista(6, "9 - Material regularização")
-                    AdicionarNaLista(6, "10 - Material complemento")
+                    AdicionarNaLista(9, "9 - Material regularização")
+                    AdicionarNaLista(10, "10 - Material complemento")
 
                 Case enTipoPedido.eComplemento
-                    AdicionarNaLista(4, "0 - Material regular")
+                    AdicionarNaLista(0, "0 - Material regular")
 
                     AdicionarNaLista(4, "4 - Material contrato")
 
                     AdicionarNaLista(6, "6 - Material emergencial")
-                    AdicionarNaLista(6, "9 - Material regularização")
-                    AdicionarNaLista(6, "10 - Material complemento")
+                    AdicionarNaLista(9, "9 - Material regularização")
+                    AdicionarNaLista(10, "10 - Material complemento")
 
             End Select
 
