@@ -703,7 +703,7 @@ Public Class ProcessoAcompanhamento
                     Else
                         _novoProcesso.adContSiProc.Preco_AdSi = _novoProcesso.adContSiProc.Preco_AdSi + precoAcompanhadoArredondadoSI
                     End If
-                    _novoProcesso.adiantamentoCont.Filter = ""
+                    _novoProcesso.adContSiProc.Filter = ""
                 Else
                     ' With no new process the undelivered share comes off the contract's approved
                     ' value. _contratoPL is loaded only by CarregarVinculosContrato, so that
@@ -1013,7 +1013,9 @@ Public Class ProcessoAcompanhamento
                     _itemProcSI.Preco_itsi -= 0.01
                     valorPrecoParaComplementar += 0.01
                     'O centavo retirado da SI de origem é acrescentado na SI correspondente do novo processo
-                    AjustarSiPrecoNegativoProcessoNovo(_itemProcSI.GetInfoData())
+                    If _novoProcesso IsNot Nothing Then
+                        AjustarSiPrecoNegativoProcessoNovo(_itemProcSI.GetInfoData())
+                    End If
                 End If
             Loop
             _itemProcSI.DefaultView.Bookmark = bookmark
@@ -1363,7 +1365,10 @@ Public Class ProcessoAcompanhamento
 
                 'Adiciona a diferença de arredondamento ao último desconto da parcela
                 If _acrescDescProc.UAURecordset.AbsolutePosition = _acrescDescProc.UAURecordset.RecordCount And CDec(valorNaoAcompanhadoDesc) - CDec(totalNaoAcompanhadoArredondado) <> 0 Then
-                    _acrescDescProc.Valor_acd = MetodosGerais.ArredN((_acrescDescProc.Valor_acd + (CDec(valorNaoAcompanhadoDesc) - CDec(totalNaoAcompanhadoArredondado))), 2)
+                    If Not acompanhaAMais Then
+                        _acrescDescProc.Valor_acd = MetodosGerais.ArredN((_acrescDescProc.Valor_acd - (CDec(valorNaoAcompanhadoDesc) - CDec(totalNaoAcompanhadoArredondado))), 2)
+                    End If
+                    valorNaoAcompanhadoTotal = MetodosGerais.ArredN(valorNaoAcompanhadoTotal + (CDec(valorNaoAcompanhadoDesc) - CDec(totalNaoAcompanhadoArredondado)), 2)
                 End If
 
                 ' Unlike the other updates, this does not check the undelivered quantity; it needs
