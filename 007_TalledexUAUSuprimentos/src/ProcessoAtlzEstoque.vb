@@ -543,6 +543,7 @@ Public Class ProcessoAtlzEstoque
           valor_total_proc = _itemProcSI.Qtde_itsi
           If item.AcompanhaRestante Then
             vlr_tot_acomp_OLD = valor_total_proc
+            vlrSaldoPendentePrimeiraSI = valor_total_proc - vlr_tot_acomp_OLD
           Else
             geraConv.Converter(0, item.quantidadeAcompanhada, vlr_tot_acomp_OLD, item.ItensProcesso.UnidProc_Item,
                  dadosInsumoProc.Unid_ins, 0, False, True, "", "")
@@ -629,7 +630,7 @@ Public Class ProcessoAtlzEstoque
         ' Service budget check with approved plus this share; its failure message replaces any
         ' gathered shortfall text.
         If Not geraPlanej.VerificarVerbaSuficienteNoServico(_itemProcSI.Empresa_itsi, _itemProcSI.Obra_itsi, _itemProcSI.Contrato_itsi, _itemProcSI.Prod_itsi, _itemProcSI.Item_itsi,
-                                                            _itemProcSI.Comp_itsi, _itemProcSI.PLMes_itsi, rs.Fields("Aprovado").Value + mat_aprov, msg, 0, False) Then
+                                                            _itemProcSI.Comp_itsi, _itemProcSI.PLMes_itsi, If(rs.EOF, 0.0, rs.Fields("Aprovado").Value) + mat_aprov, msg, 0, False) Then
           resultado.Mensagem = msg
           resultado.Sucesso = False
           Return resultado
@@ -815,6 +816,7 @@ Public Class ProcessoAtlzEstoque
         End While
       End If
       _ItensOrdemCompraHist.Save(False)
+      resultado.Sucesso = True
       Return resultado
     Catch ex As Exception
       Throw
