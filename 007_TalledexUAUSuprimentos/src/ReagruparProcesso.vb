@@ -721,18 +721,22 @@ Public Class ReagruparProcesso
             Dim objItemPedProcesso As Repositorio.ItemPedProcesso
 
             Dim objNovoItemPedProcesso As New Repositorio.ItemPedProcesso
+            Dim insumosNovoProcesso As New List(Of String)
 
             For Each item In _listaProcessosSel
+                Dim insumosDesteProcesso As New List(Of String)
                 objItemPedProcesso = GerProcessoPagamento.ConsultarItemPedProcesso(item.Empresa_proc, item.Obra_Proc, item.Num_Proc)
                 While Not objItemPedProcesso.DefaultView.EOF
-                    If GerProcessoPagamento.ConsultarItemPedProcessoPorInsumo(item.Empresa_proc, item.Obra_Proc, novoProcesso, objItemPedProcesso.Insumo_ItemProc).RowCount = 0 Then
+                    If Not insumosNovoProcesso.Contains(objItemPedProcesso.Insumo_ItemProc) AndAlso GerProcessoPagamento.ConsultarItemPedProcessoPorInsumo(item.Empresa_proc, item.Obra_Proc, novoProcesso, objItemPedProcesso.Insumo_ItemProc).RowCount = 0 Then
                         ' This is set on the source row before GetInfoData, so the copy carries
                         ' the new number.
                         objItemPedProcesso.NumProc_ItemProc = novoProcesso
                         objNovoItemPedProcesso.AddNew(objItemPedProcesso.GetInfoData)
+                        insumosDesteProcesso.Add(objItemPedProcesso.Insumo_ItemProc)
                     End If
                     objItemPedProcesso.DefaultView.MoveNext()
                 End While
+                insumosNovoProcesso.AddRange(insumosDesteProcesso)
             Next
 
             objNovoItemPedProcesso.Save(False)
@@ -1160,8 +1164,8 @@ Public Class ReagruparProcesso
                 End While
             Next
             ' This strips the last comma, so "A,B," becomes "A,B". With no rows at all, descricao
-            ' is "" and Remove throws ArgumentOutOfRangeException, which rolls back Agrupar.
-            descricao = descricao.Remove(descricao.Length - 1, 1)
+            ' stays "".
+            If descricao.Length > 0 Then descricao = descricao.Remove(descricao.Length - 1, 1)
 
             Return descricao
         Catch ex As Exception
@@ -1478,6 +1482,7 @@ Public Class ReagruparProcesso
 
             While Quantidade > 0
 
+                patrimonioInfo = New Repositorio.PatrimonioInfo
                 Status = 1
                 ' calcular a quantidade da entrada
                 If Entrada.RowCount > 0 Then
@@ -1505,7 +1510,7 @@ Public Class ReagruparProcesso
 
                 patrimonioInfo.Empresa_Pat = item.Empresa_item
                 patrimonioInfo.Obra_Pat = item.ObraProc_Item
-                patrimonioInfo.NumProc_Pat = item.NumProc_Item
+                patrimonioInfo.NumProc_Pat = 0
                 patrimonioInfo.CodIns_Pat = item.CodInsProc_Item
                 patrimonioInfo.DataAquis_Pat = Now.Date
                 patrimonioInfo.PrecoLoc_Pat = 0
