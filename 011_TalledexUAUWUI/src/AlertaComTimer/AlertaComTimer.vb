@@ -3,7 +3,7 @@ Namespace AlertaComTimer
 <ComClass()> _
 Public Class AlertaComTimer
     ''' <summary>
-    ''' One form instance is reused by every call on this object.
+    ''' A new form instance is created for each call on this object.
     ''' </summary>
     Private _frmAlerta As New frmAlertaComTimer
     Private _MensagemDeAlerta As String
@@ -31,6 +31,7 @@ Public Class AlertaComTimer
             _tipo = TipoAlerta
         End If
 
+        _frmAlerta = New frmAlertaComTimer
         _frmAlerta.Mensagem = MensagemDeAlerta
         _frmAlerta.Tempo = TempoDeEspera
         _frmAlerta.botaoRotulo = RotuloBotao
@@ -39,6 +40,7 @@ Public Class AlertaComTimer
     End Sub
     <Runtime.InteropServices.ComVisible(True)> Public Sub MostarAlertaModalTime(ByVal MensagemDeAlerta As String, ByVal TempoDeEspera As Integer, ByVal RotuloBotao As String)
         _tipo = TipoDeAlerta.MostraMensagem
+        _frmAlerta = New frmAlertaComTimer
         _frmAlerta.Mensagem = MensagemDeAlerta
         _frmAlerta.Tempo = TempoDeEspera
         _frmAlerta.botaoRotulo = RotuloBotao
@@ -51,6 +53,7 @@ Public Class AlertaComTimer
     End Sub
     <Runtime.InteropServices.ComVisible(True)> Public Sub MostrarAlerta(ByVal MensagemDeAlerta As String, ByVal TempoDeEspera As Integer, ByVal RotuloBotao As String)
         _tipo = TipoDeAlerta.MostraMensagem
+        _frmAlerta = New frmAlertaComTimer
         _frmAlerta.Mensagem = MensagemDeAlerta
         _frmAlerta.Tempo = TempoDeEspera
         _frmAlerta.botaoRotulo = RotuloBotao
