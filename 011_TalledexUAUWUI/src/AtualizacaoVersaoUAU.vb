@@ -111,7 +111,11 @@ Public Class AtualizacaoVersaoUAU
     End Sub
 
     Private Sub btnConhecerNovidades_Click(sender As System.Object, e As System.EventArgs) Handles btnConhecerNovidades.Click
-        System.Diagnostics.Process.Start("https://eventos.example/erp_uau_mapa_de_lucro_imobiliario")
+        If String.IsNullOrEmpty(Me.EnderecoNovidades) Then
+            System.Diagnostics.Process.Start("https://eventos.example/erp_uau_mapa_de_lucro_imobiliario")
+        Else
+            System.Diagnostics.Process.Start(Me.EnderecoNovidades)
+        End If
     End Sub
 
     Private Sub lnkDetalhesTecnicosAtualizacao_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDetalhesTecnicosAtualizacao.LinkClicked
