@@ -35,7 +35,7 @@ Public Class AtualizarApi
             Dim x = (From i In oDados.RetornarVersaoDesenvolvedoresAPI() Select New ParceirosVersao With {.NomeDesenvolvedor = i.Field(Of String)("Nome_des").ToString(), .VersaoDesenvolvedor = i.Field(Of String)("NumVerAPI_des").ToString()}).ToList
             ' With no partners there is no dialog and StatusAcao is left unchanged.
             If x.Count = 0 Then Exit Sub
-            Dim Fr = New AtualizacoesUAUApi
+            Using Fr = New AtualizacoesUAUApi
             Fr.AddParagrafo("A sua empresa utiliza integrações de sistema fornecidas por terceiros.")
             Fr.AddParagrafo("Caso continue, essas integrações podem ser afetadas e ter o funcionamento prejudicado.")
             Fr.AddParagrafo("Antes de confirmar a atualização certifique-se que a integração, módulos UAU, sites integrados com o UAU Web estão preparados para a versão " & versaoUAUApi & " da UAU API.")
@@ -48,6 +48,7 @@ Public Class AtualizarApi
                 ' Reached only through the cancel button, since other ways of closing are refused.
                 StatusAcaoValue = StatusAtualizacoesApi.CancelouAtualizacao
             End If
+            End Using
         Catch ex As Exception
             Throw
         End Try
