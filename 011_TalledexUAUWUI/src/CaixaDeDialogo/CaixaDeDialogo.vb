@@ -70,7 +70,9 @@ Namespace CaixaDeDialogo
             For Each i As String In opfile.FileNames
                 If (File.Exists(i)) Then
                     objInfo = New FileInfo(i)
-                    Retorno = Retorno + objInfo.OpenText.ReadToEnd
+                    Using sr As StreamReader = objInfo.OpenText
+                        Retorno = Retorno + sr.ReadToEnd
+                    End Using
                 End If
             Next
             Return Retorno
@@ -290,9 +292,10 @@ Namespace CaixaDeDialogo
 				Qualificador = System.Text.Encoding.GetEncoding(EncodeArquivo)
 		End Select
 		' Append is False, so an existing file is overwritten.
-		Dim sw As New StreamWriter(path, False, Qualificador)
-		sw.Write(conteudo)
-		sw.Close()
+		Using sw As New StreamWriter(path, False, Qualificador)
+			sw.Write(conteudo)
+			sw.Close()
+		End Using
 
 	End Sub
 
@@ -389,9 +392,10 @@ Namespace CaixaDeDialogo
 
             ' Joined with a plain backslash, so NomeArquivo must be a bare file name.
             NomeArquivo = selFolder.SelectedPath & "\" & NomeArquivo
-            Dim sw As New StreamWriter(NomeArquivo, False, Qualificador)
-            sw.Write(conteudo)
-            sw.Close()
+            Using sw As New StreamWriter(NomeArquivo, False, Qualificador)
+                sw.Write(conteudo)
+                sw.Close()
+            End Using
 
         Catch ex As Exception
             Throw
