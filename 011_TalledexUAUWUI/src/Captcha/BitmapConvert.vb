@@ -18,10 +18,12 @@ Public Class BitmapConvert
     Public Shared Function StringToBitmap(ByVal sImageData As String, ByVal altura As Integer, ByVal largura As Integer) As Bitmap
         ' Any failure, including bad Base64 or image data, returns Nothing.
         Try
-            Dim msImagem As MemoryStream = New MemoryStream(Convert.FromBase64String(sImageData))
-            Dim ImagemFloat As Bitmap = Bitmap.FromStream(msImagem)
-            Dim ImagemAltera As Bitmap = New Bitmap(ImagemFloat, largura, altura)
-            Return ImagemAltera
+            Using msImagem As MemoryStream = New MemoryStream(Convert.FromBase64String(sImageData))
+                Using ImagemFloat As Bitmap = Bitmap.FromStream(msImagem)
+                    Dim ImagemAltera As Bitmap = New Bitmap(ImagemFloat, largura, altura)
+                    Return ImagemAltera
+                End Using
+            End Using
         Catch ex As Exception
             Return Nothing
         End Try
