@@ -130,7 +130,7 @@ Namespace Captcha
     Private Sub SetFamilyName(ByVal familyName As String)
         '-- Testa se a fonte é válida
         Try
-            Dim fonte as new Font(FamilyNameValue, 12)
+            Dim fonte as new Font(familyName, 12)
             FamilyNameValue = familyName
             fonte.Dispose ()
             '-- Se não, usa uma família genérica
@@ -165,27 +165,32 @@ Namespace Captcha
 
     Public Sub GeraImagem()
 
+        Dim img As Bitmap = Nothing
+        Dim g As Graphics = Nothing
+        Dim hatchBrsh As HatchBrush = Nothing
+        Dim font As Font = Nothing
+        Dim path As GraphicsPath = Nothing
         Try
 
-            Dim img As New Bitmap(WidthValue, HeightValue, PixelFormat.Format32bppArgb)
-            Dim g As Graphics = Graphics.FromImage(img)
+            img = New Bitmap(WidthValue, HeightValue, PixelFormat.Format32bppArgb)
+            g = Graphics.FromImage(img)
 
             g.SmoothingMode = SmoothingMode.AntiAlias
 
             Dim Rect As New Rectangle(0, 0, WidthValue, HeightValue)
 
             '-- Fundo
-            Dim hatchBrsh As New HatchBrush(HatchStyle.SmallConfetti, BackColorPincel, BackColorFundo)
+            hatchBrsh = New HatchBrush(HatchStyle.SmallConfetti, BackColorPincel, BackColorFundo)
             g.FillRectangle(hatchBrsh, Rect)
             Dim size As System.Drawing.SizeF
             ' Starts one above the height, so the first size tried equals the height. It then
             ' shrinks by 1 until the text fits the width. If nothing fits, the size reaches 0 and
             ' Font throws.
             Dim fontSize As Single = Rect.Height + 1
-            Dim font As Font
             '-- Acha o maior tamanho de fonte em que o texto caiba no comprimento da imagem
             Do
                 fontSize -= 1
+                If font IsNot Nothing Then font.Dispose()
                 font = New Font(FamilyNameValue, fontSize, FontStyle.Bold)
                 size = g.MeasureString(TextoImagemValue, font)
             Loop While size.Width > Rect.Width
@@ -196,7 +201,7 @@ Namespace Captcha
             format.LineAlignment = StringAlignment.Center
 
             '-- Path com o texto formatado
-            Dim path As New GraphicsPath()
+            path = New GraphicsPath()
             path.AddString(TextoImagemValue, font.FontFamily, CInt(font.Style), font.Size, Rect, format)
 
             '-- Distorção da fonte
@@ -209,6 +214,7 @@ Namespace Captcha
             path.Warp(PointF, Rect, matrix, WarpMode.Perspective, 0F)
 
             '-- Pincel para desenhar o texto e o ruído
+            hatchBrsh.Dispose()
             hatchBrsh = New HatchBrush(HatchStyle.LargeConfetti, TextColorPincel, TextColorFundo)
             g.FillPath(hatchBrsh, path)
 
@@ -231,6 +237,11 @@ Namespace Captcha
             ImageValue = img
 
         Catch
+            If font IsNot Nothing Then font.Dispose()
+            If path IsNot Nothing Then path.Dispose()
+            If hatchBrsh IsNot Nothing Then hatchBrsh.Dispose()
+            If g IsNot Nothing Then g.Dispose()
+            If img IsNot Nothing Then img.Dispose()
             Throw
         End Try
     End Sub
@@ -240,7 +251,7 @@ Namespace Captcha
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If (Not Me.disposedValue) Then
             If (disposing) Then
-                ImageValue.Dispose()
+                If ImageValue IsNot Nothing Then ImageValue.Dispose()
             End If
         End If
         ' Set even when called from Finalize, so later calls do nothing.
