@@ -112,6 +112,9 @@ Public Class GraficoController
                         chart.ExportToImage(localArquivo, formato)
                 End Select
             Catch ex As Exception
+                If localArquivo <> "" Then
+                    MessageBox.Show(ex.Message)
+                End If
             End Try
         End If
     End Sub
@@ -183,7 +186,9 @@ Public Class GraficoController
                 chart.ExportToImage(strmImage, System.Drawing.Imaging.ImageFormat.Png)
                 ' The stream must be rewound after writing, or Bitmap would read from its end.
                 strmImage.Seek(0, IO.SeekOrigin.Begin)
-                Clipboard.SetImage(New Bitmap(strmImage))
+                Using bmp As New Bitmap(strmImage)
+                    Clipboard.SetImage(bmp)
+                End Using
             Finally
                 strmImage.Close()
             End Try
