@@ -116,6 +116,7 @@ Public Class UcGrafico
 
     Public Sub New(ByVal objGerGrafico As GraficoController)
         InitializeComponent()
+        objGerChartControl = objGerGrafico
         OnCreateControl()
     End Sub
 
