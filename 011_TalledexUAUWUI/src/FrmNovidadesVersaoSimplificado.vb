@@ -68,7 +68,7 @@ Imports Talledex.UAU.WUI.Infra
         Catch ex As Exception
             html = "Não foi possível montar a lista de novidades"
         End Try
-        WebBrowser.AllowNavigation = False
+        WebBrowser.AllowNavigation = True
         WebBrowser.DocumentText = html
         WebBrowser.ObjectForScripting = Me
         WebBrowser.AllowNavigation = True
@@ -95,6 +95,8 @@ Imports Talledex.UAU.WUI.Infra
             Me.Enabled = True
         Catch ex As Exception
             Throw
+        Finally
+            Me.Enabled = True
         End Try
     End Sub
 
