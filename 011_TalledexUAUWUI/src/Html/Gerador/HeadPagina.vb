@@ -41,11 +41,11 @@ Public Class HeadPagina
             For Each objFunc As Gerador.FuncaoPagina In Me.ListaFuncoesHead
                 retornoObj = objFunc.RetornaFuncao
                 ' The same all-or-nothing rule applies: one empty function empties the whole list.
-                ' Each line reads "Function f(a,b)..." for a function f.
+                ' Each line reads "function f(a,b)..." for a function f.
                 If String.IsNullOrEmpty(retornoObj) Then
                     Return String.Empty
                 Else
-                    retorno.AppendLine(String.Format("Function {0} ", retornoObj))
+                    retorno.AppendLine(String.Format("function {0} ", retornoObj))
                 End If
             Next
 
