@@ -41,11 +41,13 @@ Public Class HtmlPagina
             End If
 
             'Define as funções javascript
+            If Me.ConteudoHead.ListaFuncoesHead IsNot Nothing Then
             For Each objFunc As Gerador.FuncaoPagina In Me.ConteudoHead.ListaFuncoesHead
                 For Each parFunc As Gerador.ParametroFuncao In objFunc.GetParametrosFuncao
                     Head = Head.Replace("<" & parFunc.NomeParametroFuncao & ">", parFunc.ValorParametroFuncao)
                 Next
             Next
+            End If
 
             retorno.AppendLine(String.Format("<body>{0}</body>", Head))
 
