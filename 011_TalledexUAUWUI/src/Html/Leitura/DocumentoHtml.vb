@@ -32,9 +32,12 @@ Public Class DocumentoHtml
         End Set
     End Property
     Private HtmlValue As HtmlDocument
+    Private BrowserValue As WebBrowser
 
     Public Sub SetHtml(ByVal htmlString As String)
         Dim browser = New WebBrowser
+        If BrowserValue IsNot Nothing Then BrowserValue.Dispose()
+        BrowserValue = browser
 
         ' Navigating to about:blank creates the Document that Write needs to write into.
         browser.Navigate("about:blank")
@@ -52,11 +55,15 @@ Public Class DocumentoHtml
     Private disposedValue As Boolean
 
     ''' <summary>
-    ''' Nothing is released here; only the disposed flag is set.
+    ''' Releases the hidden browser that holds the document and sets the disposed flag.
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                If BrowserValue IsNot Nothing Then
+                    BrowserValue.Dispose()
+                    BrowserValue = Nothing
+                End If
             End If
 
         End If
