@@ -135,7 +135,7 @@ Public Class HtmlParsing
             Dim blocoSTR As String = ExtraiBloco(documento, linhaInicio, LinhaFim)
 
             'explora conteudo do bloco e extrai valores
-            Dim browser = New WebBrowser
+            Using browser As New WebBrowser
 
             browser.Navigate("about:blank")
             browser.ScriptErrorsSuppressed = True
@@ -143,6 +143,7 @@ Public Class HtmlParsing
             browser.Document.Write(blocoSTR)
 
             blocoSTR = MontaBlocoDeTextos(browser.Document)
+            End Using
 
             If _cadeiasAEliminarSTR Is Nothing Then
                 _cadeiasAEliminarSTR = {"&nbsp;"}
@@ -225,7 +226,7 @@ Public Class HtmlParsing
         Try
             Dim resultado As String = ""
 
-            For codBlc As Integer = linhaInicio To linhaFim - 2
+            For codBlc As Integer = linhaInicio + 1 To linhaFim - 1
                 resultado &= conteudo(codBlc) & Environment.NewLine
             Next
 
