@@ -51,7 +51,7 @@ Public Class InfoTela
         End Get
         Set(value As String)
             ' Chama a função para executar as ações no HTML somente se o valor informado de tela não estiver em branco
-            If value.Trim <> "" Then
+            If value IsNot Nothing AndAlso value.Trim <> "" Then
                 _tela = value
                 _EventosAcoesValue.onExecutarAcao("")
             End If
