@@ -9,6 +9,13 @@ Public Class IntegracaoEDI
     ''' </summary>
     Private _frmIntegracaoEDi As frmEventosIntegracaoEDI
 
+    Private ReadOnly _trava As New Object
+
+    ''' <summary>
+    ''' Signalled once the form is shown, or when no form is on its way.
+    ''' </summary>
+    Private ReadOnly _pronto As New System.Threading.ManualResetEvent(True)
+
     Public Sub Mostrar(ByVal titulo As String)
         MostrarTela(titulo)
     End Sub
@@ -17,6 +24,7 @@ Public Class IntegracaoEDI
         Try
             ' If the form was never created or is already gone, the call throws, and the popup is
             ' closed instead.
+            _pronto.WaitOne()
             _frmIntegracaoEDi.Invoke(New MethodInvoker(Sub() _frmIntegracaoEDi.Concluir(status, mensagem)))
         Catch ex As Exception
             Fechar()
@@ -33,6 +41,10 @@ Public Class IntegracaoEDI
         ' Nothing becomes an empty string so the Trim call in Mostra cannot throw.
         oParams.titulo = If(titulo Is Nothing, "", titulo)
 
+        SyncLock _trava
+            If _frmIntegracaoEDi Is Nothing Then _pronto.Reset()
+        End SyncLock
+
         ' ShowDialog blocks, so it runs on a new thread and Mostrar returns at once.
         Dim oThread As New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf Mostra))
         oThread.Start(oParams)
@@ -46,20 +58,37 @@ Public Class IntegracaoEDI
         Try
             ' Only one popup is kept. When one is already open, it is reset through Iniciar
             ' instead of opening a second.
-            If (Not Application.OpenForms.OfType(Of frmEventosIntegracaoEDI).Any) Then
-                _frmIntegracaoEDi = New frmEventosIntegracaoEDI()
-
-                If oParams.titulo.Trim <> "" Then
-                    _frmIntegracaoEDi.Text = oParams.titulo
+            Dim novo As Boolean = False
+            SyncLock _trava
+                If _frmIntegracaoEDi Is Nothing Then
+                    novo = True
+                    _pronto.Reset()
+                    _frmIntegracaoEDi = New frmEventosIntegracaoEDI()
+                    AddHandler _frmIntegracaoEDi.Shown, Sub() _pronto.Set()
                 End If
+            End SyncLock
 
-                _frmIntegracaoEDi.ShowDialog()
+            If novo Then
+                Try
+                    If oParams.titulo.Trim <> "" Then
+                        _frmIntegracaoEDi.Text = oParams.titulo
+                    End If
+
+                    _frmIntegracaoEDi.ShowDialog()
+                Finally
+                    SyncLock _trava
+                        _frmIntegracaoEDi = Nothing
+                        _pronto.Set()
+                    End SyncLock
+                End Try
             Else
+                _pronto.WaitOne()
                 _frmIntegracaoEDi.Invoke(New MethodInvoker(Sub()
                                                                _frmIntegracaoEDi.Iniciar()
                                                            End Sub))
             End If
         Catch ex As Exception
+            _pronto.Set()
             Fechar()
         End Try
     End Sub
