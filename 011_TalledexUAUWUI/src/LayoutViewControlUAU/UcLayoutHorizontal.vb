@@ -309,7 +309,9 @@ Public Class UcLayoutHorizontal
             ' A value of 1 draws image 0 (approved) and 2 draws image 1 (rejected). Any other
             ' value draws nothing, yet Handled stays True, so the default caption is never
             ' painted.
-            Dim myValue As Double = System.Convert.ToDouble(DirectCast(Me.LayoutCard, DevExpress.XtraGrid.Views.Base.ColumnView).GetRowCellValue(e.RowHandle, e.Column.FieldName))
+            Dim myValue As Double = 0
+            Dim cellValue As Object = DirectCast(Me.LayoutCard, DevExpress.XtraGrid.Views.Base.ColumnView).GetRowCellValue(e.RowHandle, e.Column.FieldName)
+            If Not IsDBNull(cellValue) Then myValue = System.Convert.ToDouble(cellValue)
             Dim locImagem As New Point(e.Bounds.Location.X, e.Bounds.Location.Y)
             If myValue = 1.0 Then
                 e.Graphics.DrawImage(imageCollection1.Images(0), locImagem)
@@ -323,11 +325,12 @@ Public Class UcLayoutHorizontal
 
     Private Sub LayoutCard_CustomDrawEmptyForeground(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) Handles LayoutCard.CustomDrawEmptyForeground
         Try
-            Dim aux_font As New Font("MS Sans Serif", 8, FontStyle.Bold)
+            Using aux_font As New Font("MS Sans Serif", 8, FontStyle.Bold)
             ' The message is inset 5 px from the top-left corner of the empty view.
             Dim aux_rectangulo As New RectangleF(e.Bounds.Left + 5, e.Bounds.Top + 5, e.Bounds.Width - 5, e.Bounds.Height - 5)
 
             e.Graphics.DrawString(Config.MensagemCustom, aux_font, Brushes.Black, aux_rectangulo)
+            End Using
         Catch ex As Exception
             Throw
         End Try
@@ -358,11 +361,10 @@ Public Class UcLayoutHorizontal
 
         Dim ValorJust As String = String.Empty
         Try
-            ' Reads row 0 of the bound DataTable, so every card shows the first row's
-            ' justification. The DataSource must be a DataTable with at least one row and a
-            ' "Justificativa_sap" column, or the exception reaches the caller. An empty value
-            ' raises no event.
-            ValorJust = DirectCast(Me.GridControle.DataSource, DataTable).Rows(0)("Justificativa_sap").ToString
+            ' Reads the focused card's row of the bound DataTable. The DataSource must be a
+            ' DataTable with a "Justificativa_sap" column, or the exception reaches the caller.
+            ' An empty value raises no event.
+            ValorJust = Me.LayoutCard.GetDataRow(Me.LayoutCard.FocusedRowHandle)("Justificativa_sap").ToString
             If ValorJust <> String.Empty Then
                 RaiseEvent GetJustificativa(ValorJust)
             End If
