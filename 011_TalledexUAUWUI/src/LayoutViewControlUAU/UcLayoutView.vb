@@ -432,7 +432,8 @@ Public Class UcLayoutView
 
     Private Sub LayoutCard_CustomDrawCardFieldCaption(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowCellCustomDrawEventArgs) Handles LayoutCard.CustomDrawCardFieldCaption
         If LCase(e.Column.Name) = "lvimagem" Then
-            Dim Status As Double = Convert.ToDouble(LayoutCard.GetRowCellValue(e.RowHandle, "StatusAprovacao_sap"))
+            Dim ValorStatus As Object = LayoutCard.GetRowCellValue(e.RowHandle, "StatusAprovacao_sap")
+            Dim Status As Double = If(IsDBNull(ValorStatus), 0, Convert.ToDouble(ValorStatus))
             Dim Reta As New Point(e.Bounds.Location.X, e.Bounds.Location.Y)
 
             ' Indexes 0 and 1 must stay in the key order set in the designer (Aprovado,
@@ -447,7 +448,8 @@ Public Class UcLayoutView
             ' The caption of this field changes with Origem_sap. Origin 15 gets
             ' "Processo/Parcela:", and every origin other than 14 and 15 gets the quotation
             ' caption.
-            Select Case Convert.ToInt32(LayoutCard.GetRowCellValue(e.RowHandle, "Origem_sap"))
+            Dim ValorOrigem As Object = LayoutCard.GetRowCellValue(e.RowHandle, "Origem_sap")
+            Select Case If(IsDBNull(ValorOrigem), 0, Convert.ToInt32(ValorOrigem))
                 'Aprovação de contrato
                 Case 14
                     e.Appearance.DrawString(e.Cache, "Nr. contrato", e.Bounds)
@@ -462,12 +464,13 @@ Public Class UcLayoutView
     End Sub
 
     Private Sub LayoutCard_CustomDrawEmptyForeground(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) Handles LayoutCard.CustomDrawEmptyForeground
-        Dim font As New Font("MS Sans Serif", 8.0F, FontStyle.Bold)
+        Using font As New Font("MS Sans Serif", 8.0F, FontStyle.Bold)
         ' The rectangle is inset 5 pixels on the left and top, but its right and bottom edges stay
         ' on the original bounds. For example, bounds (0, 0, 335, 306) give (5, 5, 330, 301).
         Dim rect As RectangleF = New RectangleF(e.Bounds.Left + 5, e.Bounds.Top + 5, e.Bounds.Width - 5, e.Bounds.Height - 5)
         ' Imprime a mensagem.
         e.Graphics.DrawString(Config.MensagemCustom, font, System.Drawing.Brushes.Black, rect)
+        End Using
     End Sub
 
     Private Sub LayoutCard_CustomColumnDisplayText(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDisplayTextEventArgs) Handles LayoutCard.CustomColumnDisplayText
