@@ -20,9 +20,9 @@ Public Class frmNovidadesVersao
         Catch ex As Exception
             html = "Não foi possível montar a lista de novidades"
         End Try
-        ' Navigation is blocked while the HTML is loaded and turned back on afterwards, so later
+        ' Navigation stays on while the HTML is loaded, so the content load and later
         ' link clicks in the page reach WebBrowser1_Navigating.
-        Me.WebBrowser1.AllowNavigation = False
+        Me.WebBrowser1.AllowNavigation = True
         Me.WebBrowser1.DocumentText = html
         Me.WebBrowser1.AllowNavigation = True
 
