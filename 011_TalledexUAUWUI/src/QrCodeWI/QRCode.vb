@@ -59,6 +59,7 @@ Public Class QRCode
         ' matches the bitmap.
         Dim captchaImage As CaptchaImagem = New CaptchaImagem(code.Width, code.Height, "", "Talledex.net")
         captchaImage.setImageValueBitmap(bmp)
+        code.Dispose()
 
         Return captchaImage
 
@@ -85,6 +86,7 @@ Public Class QRCode
             img.Save(MemStrm, System.Drawing.Imaging.ImageFormat.Png)
             imageBase64 = Convert.ToBase64String(MemStrm.ToArray)
         End Using
+        img.Dispose()
 
         Return imageBase64
 
