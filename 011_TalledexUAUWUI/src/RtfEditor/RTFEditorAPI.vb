@@ -95,7 +95,7 @@ Public Class RTFEditorAPI
     Public Function SetRTFTextRetornandoBlocoRTF(TextoRTF As String) As String
 		documento.RtfText = TextoRTF
 
-		Return RetornaRTFIntervalo(0, documento.Text.Length)
+		Return RetornaRTFIntervalo(CType(documento, SubDocument).Range)
 
 	End Function
 
@@ -143,6 +143,7 @@ Public Class RTFEditorAPI
         documento = Nothing
         RTFControle.Dispose()
         RTFControle = Nothing
+        Me.disposedValue = True
 
     End Sub
 
@@ -166,6 +167,7 @@ Public Class RTFEditorAPI
             Dim r As New RTFEditorAPI
             Dim rtfDados As String
             r.RTFText = docRtf
+            Dim rtfOriginal As String = r.RTFText
 
             ' An empty or Nothing search text leaves the document unchanged.
             If Not String.IsNullOrEmpty(textoProcurar) Then
@@ -185,13 +187,13 @@ Public Class RTFEditorAPI
 
                     ' The last "\par" is cut so the block adds no paragraph break of its own. The
                     ' page break is what separates the content.
-                    Dim indexParNoFinal As Integer = r.RTFText.LastIndexOf("\par")
-                    rtfDados = r.RTFText
+                    Dim indexParNoFinal As Integer = rtfOriginal.LastIndexOf("\par")
+                    rtfDados = rtfOriginal
 
                     If indexParNoFinal <> -1 Then
-                        rtfDados = r.RTFText.Remove(indexParNoFinal, 4)
-                        ' r is rewritten with the shortened RTF, so each later match gets a block
-                        ' with one more "\par" removed.
+                        rtfDados = rtfOriginal.Remove(indexParNoFinal, 4)
+                        ' r is rewritten with the shortened RTF, and every match gets the same
+                        ' block cut from the original RTF.
                         r.documento.Delete(r.documento.Range)
                         r.documento.AppendRtfText(rtfDados)
                     End If
