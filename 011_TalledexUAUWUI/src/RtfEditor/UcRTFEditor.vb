@@ -227,9 +227,9 @@ Namespace RtfEditor
         End Sub
 
         Public Sub CarregarStringComoDocumento(ByVal TExto As String)
-            ' Encoding.ASCII turns every character outside ASCII into "?", so accented letters do
-            ' not survive. The text is loaded as plain text, so any RTF markup shows up literally.
-            Dim byteArray = System.Text.Encoding.ASCII.GetBytes(TExto)
+            ' The text is encoded as UTF-8 with a byte order mark, so accented letters survive.
+            ' The text is loaded as plain text, so any RTF markup shows up literally.
+            Dim byteArray = System.Text.Encoding.UTF8.GetBytes(ChrW(&HFEFF) & TExto)
             Dim stream = New System.IO.MemoryStream(byteArray)
             Me.RTFControl.LoadDocument(stream, DevExpress.XtraRichEdit.DocumentFormat.PlainText)
         End Sub
@@ -346,23 +346,27 @@ Namespace RtfEditor
                 Dim rngParaP As ParagraphProperties = rangeH.BeginUpdateParagraphs(rangeH.Range)
 
                 rngParaP.Alignment = ParagraphAlignment.Left
+                rangeH.EndUpdateParagraphs(rngParaP)
 
                 ' Each inserted line ends with vbCrLf so that it forms its own paragraph.
                 Dim rng As DevExpress.XtraRichEdit.API.Native.DocumentRange = rangeH.InsertText(rangeH.CreatePosition(rangeH.Range.End.ToInt), descEmpresa & vbCrLf)
 
                 rng = rangeH.InsertText(rangeH.CreatePosition(rangeH.Range.End.ToInt), cnpjEmpresa & vbCrLf)
-                rngParaP.Alignment = ParagraphAlignment.Center
 
                 rng = rangeH.InsertText(rangeH.CreatePosition(rangeH.Range.End.ToInt), tituloRelat & vbCrLf)
+                rngParaP = rangeH.BeginUpdateParagraphs(rng)
+                rngParaP.Alignment = ParagraphAlignment.Center
                 ' Only the title line is made bold.
                 Dim rngCP As CharacterProperties = rangeH.BeginUpdateCharacters(rng)
                 rngCP.Bold = True
                 rangeH.EndUpdateCharacters(rngCP)
 
                 If caixaContabilEstaAberto Then
-                    rngParaP.Alignment = ParagraphAlignment.Right
+                    rangeH.EndUpdateParagraphs(rngParaP)
                     ' This notice is written in 8 pt red non-bold text.
                     rng = rangeH.InsertText(rangeH.CreatePosition(rangeH.Range.End.ToInt), "*Relatório para simples conferência." & vbCrLf)
+                    rngParaP = rangeH.BeginUpdateParagraphs(rng)
+                    rngParaP.Alignment = ParagraphAlignment.Right
                     rngCP = rangeH.BeginUpdateCharacters(rng)
                     rngCP.FontSize = 8
                     rngCP.ForeColor = Drawing.Color.Red
@@ -516,7 +520,7 @@ Namespace RtfEditor
                 RTFControl.ExportToPdf(memoryStream)
                 ' The array is taken before the Finally block disposes the stream, so the caller
                 ' still holds it afterwards.
-                Return memoryStream.GetBuffer
+                Return memoryStream.ToArray()
             Catch ex As Exception
                 Throw
             Finally
