@@ -368,12 +368,13 @@ Public Class UcAssistenteDeVendas
 
     Private Sub LayoutCard_CustomDrawEmptyForeground(sender As Object, e As CustomDrawEventArgs) Handles LayoutCard.CustomDrawEmptyForeground
 
-        Dim fnt As Font = New Font("MS Sans Serif", 8, FontStyle.Bold)
+        Using fnt As Font = New Font("MS Sans Serif", 8, FontStyle.Bold)
         ' The message is inset 5 pixels from the top and left. For bounds (0,0,275,231) the text
         ' area is (5,5,270,226).
         Dim rect As RectangleF = New RectangleF(e.Bounds.Left + 5, e.Bounds.Top + 5, e.Bounds.Width - 5, e.Bounds.Height - 5)
 
         e.Graphics.DrawString(Config.MensagemCustom, fnt, Brushes.Black, rect)
+        End Using
 
     End Sub
 
