@@ -687,9 +687,9 @@ Namespace UcMapaControl
                 cFuncao.NomeFuncao = "Inicializar"
 
                 stbCorpoFunc.AppendLine("{")
-                ' Saved coordinates are reparsed every time Inicializar runs, and they replace
-                ' whatever coordenadas held before.
-                stbCorpoFunc.AppendLine("    if (gstrCoordenadas != '')")
+                ' Saved coordinates are parsed only on the first load, while blnInicializarLocal is
+                ' still true, and they replace whatever coordenadas held before.
+                stbCorpoFunc.AppendLine("    if (blnInicializarLocal && gstrCoordenadas != '')")
                 stbCorpoFunc.AppendLine("       coordenadas = ConverterStringParaCoordenadas(gstrCoordenadas);")
                 stbCorpoFunc.AppendLine("    geocoder = new google.maps.Geocoder();")
                 stbCorpoFunc.AppendLine("    var myOptions = {")
@@ -723,7 +723,7 @@ Namespace UcMapaControl
                 stbCorpoFunc.AppendLine("    google.maps.event.addListener(mapa, ""click"", function (evt) {")
                 stbCorpoFunc.AppendLine("        if (evt.latLng) {")
                 stbCorpoFunc.AppendLine("            var latlng = evt.latLng;")
-                stbCorpoFunc.AppendLine("            var marker = criarMarcador(latlng, marcadores.length - 1);")
+                stbCorpoFunc.AppendLine("            var marker = criarMarcador(latlng, marcadores.length);")
                 stbCorpoFunc.AppendLine("            coordenadas.push(latlng);")
                 stbCorpoFunc.AppendLine("            marcadores.push(marker);")
                 stbCorpoFunc.AppendLine("            calcularVertices();")
