@@ -309,9 +309,10 @@ Partial Public Class UcRenegociacao
             Dim linhaAtual As System.Data.DataRow
             Dim linha As Integer
 
-            For linha = 0 To Me.LayoutCard.RowCount
-                ' Each pass works on the focused card and then moves focus forward, so which cards
-                ' change depends on where focus is when this is called.
+            Me.LayoutCard.MoveFirst()
+            For linha = 0 To Me.LayoutCard.RowCount - 1
+                ' Each pass works on the focused card and then moves focus forward, starting from
+                ' the first card.
                 linhaAtual = Me.LayoutCard.GetFocusedDataRow()
 
                 If linhaAtual(controle) = tipoCard Then
@@ -424,10 +425,11 @@ Partial Public Class UcRenegociacao
     End Sub
 
     Private Sub LayoutCard_CustomDrawEmptyForeground(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) Handles LayoutCard.CustomDrawEmptyForeground
-        Dim Fonte As Font = New Font("MS Sans Serif", 8, FontStyle.Bold)
+        Using Fonte As Font = New Font("MS Sans Serif", 8, FontStyle.Bold)
         ' The message is drawn inset 5 pixels from the top left of the empty view.
         Dim Area As RectangleF = New RectangleF(e.Bounds.Left + 5, e.Bounds.Top + 5, e.Bounds.Width - 5, e.Bounds.Height - 5)
         e.Graphics.DrawString(Me.Config.MensagemCustom, Fonte, Brushes.Black, Area)
+        End Using
     End Sub
 
     Private Sub LayoutCard_CustomColumnDisplayText(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDisplayTextEventArgs) Handles LayoutCard.CustomColumnDisplayText
