@@ -217,8 +217,8 @@ Imports DevExpress.XtraGrid.Views
     Dim Config As New LayoutViewControlUAU.ConfiguraLayoutViewer
     Dim Controler As New LayoutViewControlUAU.LayoutViewController
     Public Sub Configurar(ByVal Config As LayoutViewControlUAU.ConfiguraLayoutViewer)
-        ' Any exception ends configuration silently. Steps that already ran stay applied, and the
-        ' host receives no error.
+        ' Any exception ends configuration. Steps that already ran stay applied, and the
+        ' exception reaches the host.
         Try
             ' The event handlers below read this field, so they always use the latest
             ' configuration. Before Configurar they see the default instance created above.
@@ -257,7 +257,8 @@ Imports DevExpress.XtraGrid.Views
             Me.BackgroundImageLayout = ImageLayout.None
 
         Catch ex As Exception
-            '  ignore exceptions raised by base methods
+            '  pass exceptions raised by base methods to the host
+            Throw
         End Try
     End Sub
 
@@ -314,12 +315,13 @@ Imports DevExpress.XtraGrid.Views
     End Sub
 
     Private Sub LayoutCard_CustomDrawEmptyForeground(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) Handles LayoutCard.CustomDrawEmptyForeground
-        Dim fnt As New Font("MS Sans Serif", 8, FontStyle.Bold)
+        Using fnt As New Font("MS Sans Serif", 8, FontStyle.Bold)
         Dim rect As New System.Drawing.RectangleF(e.Bounds.Left + 5, e.Bounds.Top + 5, e.Bounds.Width - 5, e.Bounds.Height - 5)
 
         ' This is the text shown when the view has no cards. The rectangle is inset 5 pixels from
         ' the left and top.
         e.Graphics.DrawString(Config.MensagemCustom, fnt, Brushes.Black, rect)
+        End Using
     End Sub
 
     Private Sub LayoutCard_RowCellDefaultAlignment(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowCellAlignmentEventArgs) Handles LayoutCard.RowCellDefaultAlignment
