@@ -322,12 +322,13 @@ Public Class UcSaldos
     End Sub
 
     Private Sub LayoutCard_CustomDrawEmptyForeground(ByVal sender As Object, ByVal e As CustomDrawEventArgs) Handles LayoutCard.CustomDrawEmptyForeground
-        Dim Font = New Font("MS Sans Serif", 8, FontStyle.Bold)
+        Using Font = New Font("MS Sans Serif", 8, FontStyle.Bold)
 
         ' The text is inset 5 px at the top and left. For example, bounds of 0,0,308,87 give
         ' 5,5,303,82.
         Dim bounds = New RectangleF(e.Bounds.Left + 5, e.Bounds.Top + 5, e.Bounds.Width - 5, e.Bounds.Height - 5)
         e.Graphics.DrawString(Config.MensagemCustom, Font, Brushes.Black, bounds)
+        End Using
 
     End Sub
 
