@@ -16,10 +16,11 @@ Public Class ManipularImagem
     ''' <param name="caminho">Caminto completo da imagem</param>
     ''' <returns>Caminho completo da imagem resultado, em Bitmap</returns>
     Public Function ResizeImage(ByVal caminho As String) As String
+      ' Declared As Object, so Width, Height and dispose below are late-bound; GDI+ keeps the
+      ' file locked until it is disposed.
+      Dim bitmap As Object = Nothing
       Try
-        ' Declared As Object, so Width, Height and dispose below are late-bound; GDI+ keeps the
-        ' file locked until it is disposed.
-        Dim bitmap As Object = New Bitmap(caminho)
+        bitmap = New Bitmap(caminho)
         Dim larguraImagem As Integer = CInt(bitmap.Width)
         Dim alturaImagem As Integer = CInt(bitmap.Height)
         ' The output sits beside the source with "_Tiny" before the extension, e.g. C:\img\a.png
@@ -40,10 +41,8 @@ Public Class ManipularImagem
           ' Upper-left, upper-right and lower-left corners, so the whole source is stretched onto
           ' the new bitmap.
           Dim p As Point() = New Point(2) {New Point(0, 0), New Point(thumbWidth, 0), New Point(0, thumbHeight)}
-          Using g As Graphics = Graphics.FromImage(bitmap)
-            PixelX = g.DpiX.ToString
-            PixelY = g.DpiY.ToString
-          End Using
+          PixelX = CSng(bitmap.HorizontalResolution).ToString
+          PixelY = CSng(bitmap.VerticalResolution).ToString
           Using g As Graphics = Graphics.FromImage(bmp)
             g.DrawImage(bitmap, p)
           End Using
@@ -59,6 +58,8 @@ Public Class ManipularImagem
         Return caminhoImagemRedimensionada
       Catch ex As Exception
         Throw
+      Finally
+        If bitmap IsNot Nothing Then bitmap.Dispose()
       End Try
     End Function
     ''' <summary>
@@ -69,7 +70,7 @@ Public Class ManipularImagem
     ''' <remarks>____18.08.01____</remarks>
     Function ConverterImagemParaBase64(ByVal caminho As String) As String
       Dim nome As String = IO.Path.GetExtension(caminho)
-      Dim bitmap As New Bitmap(caminho)
+      Using bitmap As New Bitmap(caminho)
       Dim formatoImagem As System.Drawing.Imaging.ImageFormat
 
       ' The format comes from the extension, not the content; re-encoding means the bytes may
@@ -91,6 +92,7 @@ Public Class ManipularImagem
       Using ms As New MemoryStream()
         bitmap.Save(ms, formatoImagem)
         Return Convert.ToBase64String(ms.ToArray())
+      End Using
       End Using
     End Function
 
