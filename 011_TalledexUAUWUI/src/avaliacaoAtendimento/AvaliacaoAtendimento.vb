@@ -87,6 +87,8 @@ Namespace avaliacaoAtendimento
                             End If
                         Next
 
+                        strPrimeiroEmail = Web.HttpUtility.HtmlEncode(Web.HttpUtility.UrlEncode(strPrimeiroEmail))
+
                         codEmp = gerConf.ConsultarConfigGerais("ConfGeral", "WCodigoEmpresaTalledex", "-1")
 
                         strEmpresaEncriptada = HtmlEncode(gerSeguranca.Encriptar(codEmp))
@@ -132,7 +134,7 @@ Namespace avaliacaoAtendimento
 
                 rs = gerAtendimento.BuscarResumoAtendimentoAvaliacao(intAtendimento)
 
-                PreencheResumoAtendimento = "<br><b>Atendimento: </b>" & rs.Fields("Num_atd").Value & vbTab & "</font> <b>Status: </b>" & rs.Fields("Status_atd").Value & Choose(rs.Fields("Status_atd").Value + 1, " Aberto", " Encerrado", " Cancelado", " A retornar") & vbTab & "<b>Data cadastro: </b>" & Format(rs.Fields("DataCad_atd").Value, "dd/MM/yyyy hh:mm:ss") & "<br>" _
+                PreencheResumoAtendimento = "<br><b>Atendimento: </b>" & rs.Fields("Num_atd").Value & vbTab & "</font> <b>Status: </b>" & rs.Fields("Status_atd").Value & Choose(rs.Fields("Status_atd").Value + 1, " Aberto", " Encerrado", " Cancelado", " A retornar") & vbTab & "<b>Data cadastro: </b>" & Format(rs.Fields("DataCad_atd").Value, "dd/MM/yyyy HH:mm:ss") & "<br>" _
                             & "<b>Tipo do atendimento: </b>" & gerAtendimento.RetornaDescricaoTipoAtend(rs.Fields("Tipo_atd").Value.ToString) & vbTab _
                             & "<b>Assunto: </b>" & rs.Fields("CodCateg_atd").Value & " " & rs.Fields("Desc_cger").Value _
                             & "<br><br><b>Descrição </b>" & TextoParaHtml(rs.Fields("Descr_atd").Value) & "<br><br>"
@@ -231,9 +233,9 @@ Namespace avaliacaoAtendimento
 
                     strAssunto = strAssunto + (
                                 "<br><b>Responsável: </b>" & RetornaPrimeiroNome(rs.Fields("QuemR_pen").Value) & vbTab &
-                                "<b>Status:</b> " & rs.Fields("Status_pen").Value & Choose(rs.Fields("Status_pen").Value + 1, " Aberto", " Encerrado", " Cancelado", " A retornar") & vbTab &
-                                "<b>Criação: </b>" & Format(rs.Fields("QdoL_pen").Value, "dd/MM/yyyy hh:mm:ss") & vbTab & vbTab &
-                                "<b>Conclusão: </b>" & Format(rs.Fields("QdoR_pen").Value, "dd/MM/yyyy hh:mm:ss") & vbTab & vbTab & "<br>" &
+                                "<b>Status:</b> " & rs.Fields("Status_pen").Value & Choose(rs.Fields("Status_pen").Value + 1, " Pendente", " Resolvido", " Suspensa", " Cancelado") & vbTab &
+                                "<b>Criação: </b>" & Format(rs.Fields("QdoL_pen").Value, "dd/MM/yyyy HH:mm:ss") & vbTab & vbTab &
+                                "<b>Conclusão: </b>" & Format(rs.Fields("QdoR_pen").Value, "dd/MM/yyyy HH:mm:ss") & vbTab & vbTab & "<br>" &
                                 "<b>Descrição: </b>" & TextoParaHtml(rs.Fields("ObsCliente_pwfp").Value) & vbTab & vbTab & "<br>")
 
                     rs1 = gerPendencia.ConsultarPendenciaObservacao(rs.Fields("Num_pen").Value, rs.Fields("QdoL_pen").Value, rs.Fields("QuemR_pen").Value, True).DefaultView
@@ -244,7 +246,7 @@ Namespace avaliacaoAtendimento
                             blnTituloObs = False
                         End If
                         strAssunto = strAssunto + (
-                                    "<b>Lançamento: </b>" & Format(rs1.Fields("DataCad_pdo").Value, "dd/MM/yyyy hh:mm:ss") & vbTab &
+                                    "<b>Lançamento: </b>" & Format(rs1.Fields("DataCad_pdo").Value, "dd/MM/yyyy HH:mm:ss") & vbTab &
                                     "<b>Quem: </b>" & RetornaPrimeiroNome(rs1.Fields("UsrCad_pdo").Value) & vbTab &
                                     "<br><b>Observação: </b><br>" & TextoParaHtml(rs1.Fields("Obs_pdo").Value) & " <br>")
                         rs1.MoveNext()
@@ -300,10 +302,10 @@ Namespace avaliacaoAtendimento
                     strMensagem = strMensagem + (
                         "<b>Quem lançou:</b> <font color=blue> " & rs.Fields("QuemL_pen").Value & vbTab &
                         "</font> <b>Número da pendência:</b> <font color=blue> " & rs.Fields("Num_pen").Value & vbTab & vbTab &
-                        "</font> <b>Quando lançou:</b> <font color=blue> " & Format(rs.Fields("QdoL_pen").Value, "dd/MM/yyyy hh:mm:ss") & "</font> <br>" &
+                        "</font> <b>Quando lançou:</b> <font color=blue> " & Format(rs.Fields("QdoL_pen").Value, "dd/MM/yyyy HH:mm:ss") & "</font> <br>" &
                         "<b>Responsável:</b> <font color=blue> " & rs.Fields("QuemR_pen").Value & vbTab &
                         "</font> <b>Data aviso:</b> <font color=blue> " & Format(rs.Fields("DtAviso_pen").Value, "dd/MM/yyyy") & vbTab & vbTab &
-                        "</font> <b>Hora aviso:</b> <font color=blue> " & Format(rs.Fields("HrAviso_pen").Value, "hh:mm:ss") & "</font> <br>" &
+                        "</font> <b>Hora aviso:</b> <font color=blue> " & Format(rs.Fields("HrAviso_pen").Value, "HH:mm:ss") & "</font> <br>" &
                         "<b>Data prevista:</b> <font color=blue> " & Format(rs.Fields("DtPrev_pen").Value, "dd/MM/yyyy") & vbTab & vbTab &
                         "</font> <b>Quando retorno:</b> <font color=blue> " & Format(rs.Fields("QdoR_pen").Value, "dd/MM/yyyy") & "</font> <br>" &
                         "<b>N. passo:</b> <font color=blue> " & rs.Fields("NumPasso_pwfp").Value & vbTab & vbTab &
