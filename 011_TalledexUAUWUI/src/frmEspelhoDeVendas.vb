@@ -267,7 +267,7 @@ Public Class frmEspelhoDeVendas
     Private Function RetonaNumeroUnidade(ByVal top As Integer, ByVal left As Integer) As Integer
         Dim qtdeUnidades = unidTop.Count
         Dim unidade As Integer
-        For index As Integer = 0 To qtdeUnidades
+        For index As Integer = 0 To qtdeUnidades - 1
             If (unidTop(index) = top And unidleft(index) = left) = True Then
                 unidade = index
                 Return unidade
@@ -279,6 +279,11 @@ Public Class frmEspelhoDeVendas
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
+    End Sub
+    Private Sub frmEspelhoDeVendas_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler Timer.Elapsed, AddressOf DispararTimer
+        Timer.Stop()
+        Timer.Dispose()
     End Sub
     ''' <summary>
     ''' KeyPreview is not set, so Escape pressed while a read-only text box has focus never reaches
@@ -571,7 +576,20 @@ Public Class frmEspelhoDeVendas
         Dim lblValorTemp = Me.lblValor
         Dim txtValorTemp = Me.txtValor
 
+        Dim marcadores As New List(Of PictureBox)
+        For Each ctl As Control In Me.Controls
+            If TypeOf ctl Is PictureBox AndAlso ctl IsNot detalhesTemp Then
+                marcadores.Add(CType(ctl, PictureBox))
+            End If
+        Next
+
         Me.Controls.Clear()
+
+        For Each marcador As PictureBox In marcadores
+            If marcador.Region IsNot Nothing Then marcador.Region.Dispose()
+            If marcador.BackgroundImage IsNot Nothing Then marcador.BackgroundImage.Dispose()
+            marcador.Dispose()
+        Next
 
         Me.Controls.Add(lblStatusTemp)
         Me.Controls.Add(lblIdentificadorTemp)
