@@ -50,7 +50,7 @@ Imports Talledex.UAU.Comp
 
     Private Sub webPersonalizada_NewWindow(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles webPersonalizada.NewWindow
         e.Cancel = True
-        Process.Start(url.ToString())
+        OpenLink(_link)
     End Sub
 
     ''' <summary>
@@ -71,7 +71,7 @@ Imports Talledex.UAU.Comp
         Try
             Dim caminhoImagem As String = "http://novidades.example/testenovidades/" + imagem
             html = "<!DOCTYPE html>"
-            html = "<html lang='pt-br'>"
+            html += "<html lang='pt-br'>"
             html += "<head>"
             html += "<meta http-equiv='Content-Type' content='text/html; charset=UTF-8'>"
             html += "<meta charset='utf-8'>"
