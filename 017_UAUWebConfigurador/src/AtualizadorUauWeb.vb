@@ -203,6 +203,7 @@ Public Class AtualizadorUauWeb
                                 versaoAtualizador = ObterVersaoPortalUauWsAtualizador(dirFisico)
 
                                 If versaoAtualizador = String.Empty Then
+                                    resultadoEx = New Talledex.UAU.Comp.ResultadoExecucao
                                     resultadoEx.Mensagem = "Não foi encontrado a pasta Módulos do site " & site.Name & "/" & app.Path.TrimStart("/") & " ou o arquivo UauAPI.uau não existe."
                                     resultadoEx.Sucesso = False
                                     resultado.Add(resultadoEx)
@@ -362,7 +363,7 @@ Public Class AtualizadorUauWeb
 
             ' An installed version equal to or newer than the package's is reported as Sucesso
             ' False with the text that GravarLogEventos logs as a warning.
-            If Convert.ToInt32(versaoInstalada) >= Convert.ToInt32(versaoAtualizador) Then
+            If CompararVersoes(versaoWebService, versaoWebAtualizador) >= 0 Then
                 resultado.Mensagem = "Não é necessário realizar a atualização do UauWeb. A versão atual está atualizada para o site " & site & "/" & virtualPath.TrimStart("/")
                 resultado.Sucesso = False
                 Return resultado
@@ -377,6 +378,15 @@ Public Class AtualizadorUauWeb
             Throw New Exception("Ocorreu erro na validação das versões do instalador e APIs do cliente." & Chr(13) & Chr(10) &
                                            ex.Message)
         End Try
+    End Function
+
+    Private Function CompararVersoes(ByVal partesA() As String, ByVal partesB() As String) As Integer
+        For i As Integer = 0 To Math.Max(partesA.Length, partesB.Length) - 1
+            Dim a As Long = If(i < partesA.Length, Convert.ToInt64(partesA(i)), 0L)
+            Dim b As Long = If(i < partesB.Length, Convert.ToInt64(partesB(i)), 0L)
+            If a <> b Then Return a.CompareTo(b)
+        Next
+        Return 0
     End Function
 
     ''' <summary>
