@@ -548,15 +548,14 @@ Public Class Configurador
                     Exit Sub
                 End If
 
-                ' Versions are compared as whole integers once the dots are removed, for example
-                ' "2.5.1" becomes 251 and "2.6.0" becomes 260. This follows version order only
-                ' when both strings have the same number of digits in each part. More than ten
-                ' digits overflows Int32, and the Catch below reports it.
-                If Convert.ToInt32(atualizadorUAU.Replace(".", "")) > Convert.ToInt32(uauBDAPI.Replace(".", "")) Then
+                ' Versions are compared part by part as Version values, for example "2.5.1" is
+                ' lower than "2.6.0". A string that is not a valid version throws, and the Catch
+                ' below reports it.
+                If New Version(atualizadorUAU) > New Version(uauBDAPI) Then
                     versaoInstalada.ForeColor = Color.Red
                     versaoAtualizador.ForeColor = Color.Green
                     atualizarUauWeb.Enabled = True
-                ElseIf Convert.ToInt32(atualizadorUAU.Replace(".", "")) = Convert.ToInt32(uauBDAPI.Replace(".", "")) Then
+                ElseIf New Version(atualizadorUAU) = New Version(uauBDAPI) Then
                     versaoAtualizador.ForeColor = Color.Green
                     versaoInstalada.ForeColor = Color.Green
                     atualizarUauWeb.Enabled = False
@@ -667,7 +666,7 @@ Public Class Configurador
             Dim poolApp As String = String.Empty
             Dim iis As New Dradevio.Utils.IIS
 
-            poolApp = iis.RetornarPoolAppPorDiretorioFisico(caminhoFisico(0))
+            poolApp = iis.RetornarPoolAppPorDiretorioFisico(caminhoFisico)
             iis.SetAppPoolLocalSystem(poolApp)
 
             resultado.Sucesso = True
