@@ -57,9 +57,9 @@ Public Class instConexao
 
         Dim DirInstalacao As String = Context.Parameters("DIRETORIO").Trim
         Dim strLogNomeArquivo As String = Path.Combine(DirInstalacao, "Instalacao_PortalUAU.log")
+        Dim CaminhoLogo As String = Context.Parameters("CAMINHOLOGO").Trim
         ' This constructor overwrites any log left by an earlier run.
         Dim swLiberaFuncao As New StreamWriter(strLogNomeArquivo)
-        Dim CaminhoLogo As String = Context.Parameters("CAMINHOLOGO").Trim
 
         Try
             ' With AutoFlush on, every line reaches disk even when an exception ends the install
