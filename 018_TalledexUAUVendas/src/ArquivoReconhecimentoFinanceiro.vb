@@ -131,7 +131,7 @@ Public Class ArquivoReconhecimentoFinanceiro
                 ' zeros removed: "0001234" becomes "001234", then 1234, then "1234". Matches are
                 ' sorted by company, then account, then newest registration date, and only the
                 ' first one replaces NU_CONTA_CORRENTE.
-                For Each itenConta In (LEmpresasConta.Where(Function(c) c.LContas.Contains(item.NU_CONTA_CORRENTE) OrElse (IsNumeric(item.NU_CONTA_CORRENTE) AndAlso c.LContasAntigas.Contains(CStr(Convert.ToInt64(item.NU_CONTA_CORRENTE.Substring(1)))))).OrderBy(Function(c) c.Empresa).ThenBy(Function(c) c.Conta).ThenByDescending(Function(c) c.DataCadastro).ToList())
+                For Each itenConta In (LEmpresasConta.Where(Function(c) c.LContas.Contains(item.NU_CONTA_CORRENTE) OrElse (IsNumeric(item.NU_CONTA_CORRENTE) AndAlso Long.TryParse(item.NU_CONTA_CORRENTE.Substring(1), Nothing) AndAlso c.LContasAntigas.Contains(CStr(Convert.ToInt64(item.NU_CONTA_CORRENTE.Substring(1)))))).OrderBy(Function(c) c.Empresa).ThenBy(Function(c) c.Conta).ThenByDescending(Function(c) c.DataCadastro).ToList())
                     item.NU_CONTA_CORRENTE = itenConta.Conta
                     Exit For
                 Next
@@ -360,19 +360,21 @@ Public Class ArquivoReconhecimentoFinanceiro
                     'NU_CONTRATO
                     .NU_CONTRATO = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "NU_CONTRATO")).FirstOrDefault().Posicao)), String.Empty)
                     'DT_VENCIMENTO
-                    Dim DT_VENCIMENTO As String = Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "DT_VENCIMENTO")).FirstOrDefault().Posicao))
+                    Dim DT_VENCIMENTO As String = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "DT_VENCIMENTO")).FirstOrDefault().Posicao)), String.Empty)
                     Date.TryParse(DT_VENCIMENTO, .DT_VENCIMENTO)
                     'DT_PAGAMENTO
-                    Dim DT_PAGAMENTO As String = Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "DT_PAGAMENTO")).FirstOrDefault().Posicao))
+                    Dim DT_PAGAMENTO As String = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "DT_PAGAMENTO")).FirstOrDefault().Posicao)), String.Empty)
                     Date.TryParse(DT_PAGAMENTO, .DT_PAGAMENTO)
                     'DT_REMESSA
-                    Dim DT_REMESSA As String = Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "DT_REMESSA")).FirstOrDefault().Posicao))
+                    Dim DT_REMESSA As String = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "DT_REMESSA")).FirstOrDefault().Posicao)), String.Empty)
                     Date.TryParse(DT_REMESSA, .DT_REMESSA)
                     'VR_PAGO
-                    .VR_PAGO = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "VR_PAGO")).FirstOrDefault().Posicao)).ToString().Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator), Decimal.Zero)
+                    Dim VR_PAGO As Object = Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoArquivo, "VR_PAGO")).FirstOrDefault().Posicao))
+                    .VR_PAGO = ValidarTipoDeDado(If(IsDBNull(VR_PAGO), Nothing, VR_PAGO.ToString().Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)), Decimal.Zero)
                     'NU_CONTA_CORRENTE
                     Dim ContaUAU As String = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoUau, "Conta")).FirstOrDefault().Posicao)), String.Empty)
-                    Dim ContaARQ As String = ValidarTipoDeDado(Row(GetColumnIndexByLetter(lstCamposCfg.Where(Function(c) String.Equals(c.CampoUau, "Dígito conta")).FirstOrDefault().Posicao)), String.Empty)
+                    Dim PosicaoDigito As String = lstCamposCfg.Where(Function(c) String.Equals(c.CampoUau, "Dígito conta")).FirstOrDefault().Posicao
+                    Dim ContaARQ As String = If(String.IsNullOrEmpty(PosicaoDigito), String.Empty, ValidarTipoDeDado(Row(GetColumnIndexByLetter(PosicaoDigito)), String.Empty))
                     ' Account and digit columns are joined as they stand. No operation column is
                     ' read, and every row gets 0, the code the text reader gives to "DEBITO".
                     .NU_CONTA_CORRENTE = String.Concat(ContaUAU, ContaARQ)
