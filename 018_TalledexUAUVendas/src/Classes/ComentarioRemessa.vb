@@ -79,7 +79,7 @@ Public Class ComentarioRemessa
                 For Each item As DTOChaveVenda In _listaVendas
                     ' A sale with no matching slips still gets a comment with the header lines
                     ' only.
-                    Dim itensRemessa = _listaRemessa.Where(Function(x) x.Empresa = item.Empresa And x.NumeroVenda = item.NumeroVenda And x.NumeroArquivo = item.NumeroArquivo)
+                    Dim itensRemessa = _listaRemessa.Where(Function(x) x.Empresa = item.Empresa And x.Obra = item.Obra And x.NumeroVenda = item.NumeroVenda And x.NumeroArquivo = item.NumeroArquivo)
                     ' The same title is used to insert the comment and to link it, so both calls
                     ' must see identical text.
                     comentario = String.Format("VENDAS {0}-{1}", item.NumeroVenda, item.Obra)
