@@ -14,7 +14,7 @@ Public Class DTOCampanhaDesconto : Implements IDisposable
     ''' </summary>
     Public Function RetornaItemLista(ByVal index As Integer) As DTOConfiguracaoCampanha
         Try
-            If index > 0 AndAlso index < Me._listaCampanha.Count Then
+            If index >= 0 AndAlso index < Me._listaCampanha.Count Then
                 Return Me._listaCampanha(index)
             Else
                 Return Nothing
