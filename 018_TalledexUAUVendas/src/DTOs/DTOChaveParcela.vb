@@ -23,5 +23,12 @@ Public Class DTOChaveParcela
             Me.Venda = obj.Venda AndAlso Me.NumeroParcela = obj.NumeroParcela AndAlso
             Me.NumeroParcelaGeral = obj.NumeroParcelaGeral AndAlso Me.TipoParcela = obj.TipoParcela
     End Function
+
+    ''' <summary>
+    ''' Uses only the numeric fields, so it stays consistent with Equals under any string comparison mode.
+    ''' </summary>
+    Public Overrides Function GetHashCode() As Integer
+        Return Tuple.Create(Me.Empresa, Me.Venda, Me.NumeroParcela, Me.NumeroParcelaGeral).GetHashCode()
+    End Function
 End Class
 End Namespace
