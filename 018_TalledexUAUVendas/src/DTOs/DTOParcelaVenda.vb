@@ -18,8 +18,8 @@ Public Class DTOParcelaVenda
     ''' </summary>
     Public Overrides Function GetHashCode() As Integer
         Return String.Concat(
-            Me.Empresa.ToString, "|", Me.Obra.ToString, "|", Me.NumeroDaVenda.ToString, "|", Me.NumeroDaParcela.ToString, "|",
-            Me.NumeroDaParcelaGeral.ToString, "|", Me.TipoDaParcela.ToString
+            Me.Empresa.ToString, "|", Me.Obra, "|", Me.NumeroDaVenda.ToString, "|", Me.NumeroDaParcela.ToString, "|",
+            Me.NumeroDaParcelaGeral.ToString, "|", Me.TipoDaParcela
         ).GetHashCode
 
     End Function
@@ -30,9 +30,9 @@ Public Class DTOParcelaVenda
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         If TypeOf obj Is DTOParcelaVenda Then
             Dim parcela As DTOParcelaVenda = DirectCast(obj, DTOParcelaVenda)
-            Return Me.Empresa.Equals(parcela.Empresa) AndAlso Me.Obra.Equals(parcela.Obra) AndAlso
+            Return Me.Empresa.Equals(parcela.Empresa) AndAlso String.Equals(Me.Obra, parcela.Obra) AndAlso
                 Me.NumeroDaVenda.Equals(parcela.NumeroDaVenda) AndAlso Me.NumeroDaParcela.Equals(parcela.NumeroDaParcela) AndAlso
-                Me.NumeroDaParcelaGeral.Equals(parcela.NumeroDaParcelaGeral) AndAlso Me.TipoDaParcela.Equals(parcela.TipoDaParcela)
+                Me.NumeroDaParcelaGeral.Equals(parcela.NumeroDaParcelaGeral) AndAlso String.Equals(Me.TipoDaParcela, parcela.TipoDaParcela)
         End If
         Return False
     End Function
