@@ -66,9 +66,8 @@ Public Class DTORecebimentoSimplificado
     Public Property UsuarioLogado As String
         Get
             ' Always returned upper-cased, while the stored value keeps the case it was given. It
-            ' must be set before it is read, because ToUpper on Nothing throws
-            ' NullReferenceException.
-            Return _UsuarioLogado.ToUpper()
+            ' reads as Nothing until it is set.
+            Return If(_UsuarioLogado Is Nothing, Nothing, _UsuarioLogado.ToUpper())
         End Get
         Set(value As String)
             _UsuarioLogado = value
