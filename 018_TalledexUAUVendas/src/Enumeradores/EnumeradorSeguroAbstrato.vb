@@ -210,10 +210,16 @@ Namespace Enumeradores
         ''' <param name="tipoEnumerador">Tipo da classe do enumerador</param>
         ''' <param name="valor">Valor a ser buscado</param>
         Protected Shared Function ObtenhaItem(tipoEnumerador As Type, valor As String) As T
-            ' If returns the first non-Nothing result, so a description match wins. Id is searched
-            ' only when no description matches.
-            Return If(CObj(ObtenhaItem(tipoEnumerador, CObj(valor), "Descricao")),
-                      ObtenhaItem(tipoEnumerador, CObj(valor), "Id"))
+            ' A description match wins. Id is searched only when no description matches, with the
+            ' string converted to Integer first; items without a numeric identifier give Nothing.
+            Dim item As Object = ObtenhaItem(tipoEnumerador, CObj(valor), "Descricao")
+            Dim numero As Integer
+            If item IsNot Nothing OrElse Not Integer.TryParse(valor, numero) Then Return item
+            Try
+                Return ObtenhaItem(tipoEnumerador, CObj(numero), "Id")
+            Catch ex As Reflection.TargetInvocationException
+                Return Nothing
+            End Try
         End Function
 
         ''' <summary>
