@@ -102,6 +102,9 @@ Public Class ExportacaoVenda
                 ' An unsupported extension returns False after the sales were already queried. No
                 ' sale file and no slip file are written.
                 _inconsistencias.Add("O formato de arquivo escolhido para exportação não é suportado.")
+                For Each rec In vendas
+                    rec.Close()
+                Next
                 Return False
             End If
 
@@ -445,6 +448,7 @@ Public Class ExportacaoVenda
                         RecordAux.MoveNext()
                     End While
 
+                    RecordAux.Close()
                     strFiltro = String.Format("Empresa_rec = {0} AND Obra_rec = '{1}' AND NumVend_rec = {2}", objVenda.Empresa, objVenda.Obra, objVenda.Numero)
                     RecordAux = listaVendasExportadas(5)
                     'Pega uma lista de recebimentos da parcela pela Empresa,Obra e número de venda
@@ -1490,7 +1494,7 @@ Public Class ExportacaoVenda
             dic.Add(102, New Coluna("IndicePosObra_vcr", GetType(Short)))
             dic.Add(103, New Coluna("JurosAnual_vcr", GetType(Decimal)))
             dic.Add(104, New Coluna("AplicacaoJuros_vcr", GetType(Short)))
-            dic.Add(105, New Coluna("DataAssinaturaCessao_vhist", GetType(Decimal)))
+            dic.Add(105, New Coluna("DataAssinaturaCessao_vhist", GetType(Date)))
             dic.Add(106, New Coluna("NumNovaVend_vhist", GetType(Short)))
 
             Return dic
