@@ -181,13 +181,14 @@ Public Class GerAcompContratoVenda
                 ' twice.
                 If itens(n).ListaImpostosDetalhados Is Nothing Then
                     valISSServicos = 0
+                    idNotaFiscalEntrada = 0
                     infoItensNF = New ItensNotaFiscalInfoExt
 
                     empresas = cEmpresas.BuscarConfigRedICMSEmp(itens(n).Empresa)
 
                     If empresas.RowCount > 0 Then
-                        ' idNotaFiscalEntrada lives outside the loop. When the field is null or no
-                        ' row comes back, the previous item's value (or 0) is reused.
+                        ' idNotaFiscalEntrada is reset for each item. When the field is null or no
+                        ' row comes back, 0 is used.
                         If Not IsDBNull(empresas.DefaultView.Fields("NumApiSaidaServ_efisc").Value) Then
                             idNotaFiscalEntrada = CInt(empresas.DefaultView.Fields("NumApiSaidaServ_efisc").Value)
                         End If
@@ -244,10 +245,10 @@ Public Class GerAcompContratoVenda
                                 ' This is declared as Object, so member access is late-bound. The
                                 ' conversions turn the results back into typed arguments.
                                 Dim primeiro As Object = grp.First()
-                                ' Every value in the group is summed, including PorBaseCalc and
-                                ' Aliquota. Two ISS entries at 5% therefore merge into one entry
-                                ' showing 10%.
-                                Return New DTOInformacoesImpostoContratoVenda(CStr(primeiro.CodImposto), grp.Sum(Function(x) x.PorBaseCalc), grp.Sum(Function(x) x.ValorBaseCalc), grp.Sum(Function(x) x.Aliquota), grp.Sum(Function(x) x.ValorImposto), CBool(primeiro.Deduzir), CInt(primeiro.CodSr), CStr(primeiro.CapReceitaVenda), CStr(primeiro.HistLancamentoReceitaVenda))
+                                ' Base and tax values are summed; PorBaseCalc and Aliquota come
+                                ' from the first entry. Two ISS entries at 5% therefore merge into
+                                ' one entry showing 5%.
+                                Return New DTOInformacoesImpostoContratoVenda(CStr(primeiro.CodImposto), CDbl(primeiro.PorBaseCalc), grp.Sum(Function(x) x.ValorBaseCalc), CDbl(primeiro.Aliquota), grp.Sum(Function(x) x.ValorImposto), CBool(primeiro.Deduzir), CInt(primeiro.CodSr), CStr(primeiro.CapReceitaVenda), CStr(primeiro.HistLancamentoReceitaVenda))
                             End Function).ToList()
                     End If
                     Return prod
@@ -338,8 +339,8 @@ Public Class GerAcompContratoVenda
         Try
             Dim grupos = listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = municipio)) _
                         .GroupBy(Function(i) New With {Key .Prod = i.Produto, Key .Cod = i.CodServicoFiscal, Key .Mun = If(quebrarPorMunicipio, i.Municipio, 0)})
-            ' Only the first item of each product is kept. Later measurements of the same product
-            ' add nothing to its quantity or value on the invoice.
+            ' One stored item of each product is returned, not a copy, so a caller can set its tax
+            ' list on it. GerarNotaFiscal adds the quantities and values of its other measurements.
             Return grupos.Select(Function(g) g.First()).ToArray()
         Catch ex As Exception
             Throw
@@ -398,21 +399,25 @@ Public Class GerAcompContratoVenda
                 End If
             End If
 
+            ' A product measured more than once is invoiced with the quantities and values of all
+            ' its stored items.
+            Dim itensDoProduto = Function(p As DTOProdutoContratoVenda) listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso i.Produto = p.Produto AndAlso i.CodServicoFiscal = p.CodServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = p.Municipio))
             For n = 0 To itens.Count - 1
                 infoItensNF = New ItensNotaFiscalInfoExt
                 valISSServicos = 0
+                Dim valorProduto As Double = itensDoProduto(itens(n)).Sum(Function(i) i.ValorTotal)
                 ' Unlike the tax calculation, this average is not rounded.
                 oGerNotaFiscal.PreencherInfoItensServico(infoItensNF, idNotaFiscalEntrada,
                     itens(n).Empresa, itens(0).Empresa, CStr(itens(n).Produto),
-                    "", itens(n).Unidade, 1, itens(n).ValorTotal,
-                    itens.Average(Function(i) i.Quantidade), valISSServicos, itens(n).Cliente)
-                oGerNotaFiscal.CalcularValoresItemServico(infoItensNF, itens(n).ValorTotal, valISSServicos)
+                    "", itens(n).Unidade, 1, valorProduto,
+                    itens.Average(Function(i) itensDoProduto(i).Sum(Function(x) x.Quantidade)), valISSServicos, itens(n).Cliente)
+                oGerNotaFiscal.CalcularValoresItemServico(infoItensNF, valorProduto, valISSServicos)
                 notaFiscal.AddItensServico(infoItensNF)
             Next
 
             ' The note value is the sum of the item totals, rounded to 2 places. Passing Nothing
             ' for the sale gives 0.
-            RetornaDTONotaFiscal(notaFiscal, itens(0).Empresa, itens(0).ObraVenda, Nothing, usuario, Math.Round(itens.Sum(Function(i) i.ValorTotal), 2), itens(0).Cliente, idServicoFiscal, Date.Today, String.Empty)
+            RetornaDTONotaFiscal(notaFiscal, itens(0).Empresa, itens(0).ObraVenda, Nothing, usuario, Math.Round(itens.Sum(Function(i) itensDoProduto(i).Sum(Function(x) x.ValorTotal)), 2), itens(0).Cliente, idServicoFiscal, Date.Today, String.Empty)
             nf = oGerNotaFiscal.GravarDados(notaFiscal, True, usuario, TiposModelosNotasFiscais.Municipal)
             If Not nf.Sucesso Then
                 logRetorno = String.Format("Nota fiscal da venda nº {0}, empresa {1}, obra '{2}', não foi gerada devido as inconsistências abaixo: {3} {4}", venda, itens(0).Empresa, itens(0).ObraVenda, vbNewLine, nf.Mensagem)
@@ -424,7 +429,7 @@ Public Class GerAcompContratoVenda
             ' The loop is bounded by RecordCount and advances with MoveNext. One link is written
             ' per installment returned.
             For iContParc As Integer = 0 To oRsParcelas.RecordCount - 1
-                oGerNotaFiscal.IncluirVinculoNotaVendaParcela(CInt(itens(0).Empresa), notaFiscal.infoNotasFiscais.Num_nf, itens(0).Obra, venda, CInt(oRsParcelas.Fields("NumParc_Prc").Value), CInt(oRsParcelas.Fields("NumParcGer_Prc").Value), CStr(oRsParcelas.Fields("Tipo_Prc").Value), usuario, CDate(oRsParcelas.Fields("Data_Ven").Value))
+                oGerNotaFiscal.IncluirVinculoNotaVendaParcela(CInt(itens(0).Empresa), notaFiscal.infoNotasFiscais.Num_nf, itens(0).ObraVenda, venda, CInt(oRsParcelas.Fields("NumParc_Prc").Value), CInt(oRsParcelas.Fields("NumParcGer_Prc").Value), CStr(oRsParcelas.Fields("Tipo_Prc").Value), usuario, CDate(oRsParcelas.Fields("Data_Ven").Value))
                 oRsParcelas.MoveNext()
             Next
 
