@@ -32,6 +32,7 @@ Partial Public Class GerCampanhaDesconto
 
 
         Catch ex As Exception
+            AbrirTransacao.RollbackTransaction()
             Throw
         Finally
 
@@ -291,7 +292,7 @@ Partial Public Class GerCampanhaDesconto
                         ' An instalment counts for early payment when its type is in the campaign
                         ' list, it is not yet due, and at least one whole 30-day month remains: 29
                         ' days gives 0 and 45 gives 1 after truncation.
-                        If ConsiderarParcelaAntecipacao(tiposParcelaAntecipacao, dtoParcelas.tipoDaParcela) AndAlso dataCalculo <= CDate(dtParcela(p)("Data_Prc")) AndAlso CInt(Int(Funcoes.Dias360(dataCalculo, CDate(dtParcela.Rows(p).Item("Data_Prc")), 0) / 30)) > 0 Then
+                        If ConsiderarParcelaAntecipacao(tiposParcelaAntecipacao, dtoParcelas.tipoDaParcela) AndAlso dataCalculo <= CDate(dtParcela.Rows(p).Item("Data_Prc")) AndAlso CInt(Int(Funcoes.Dias360(dataCalculo, CDate(dtParcela.Rows(p).Item("Data_Prc")), 0) / 30)) > 0 Then
                             qntParcelaAntecipar += 1
                         End If
 
