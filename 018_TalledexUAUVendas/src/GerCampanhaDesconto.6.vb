@@ -226,7 +226,10 @@ SELECT *
             Dim _strCondTipoParcelas As String = ""
             ' When the flag is set, only the campaign's own instalment types are counted.
             If dadosCampanha.InadimplenciaSoEmParcDaCampanha_cd = 1 Then
-                _strCondTipoParcelas = String.Format("   AND ContasReceber.Tipo_Prc IN ({0})", BuscarTiposDeParcelasDaCampanhaIN(dadosCampanha.Num_cd))
+                Dim _tiposDeParcelasIN As String = BuscarTiposDeParcelasDaCampanhaIN(dadosCampanha.Num_cd)
+                If _tiposDeParcelasIN <> String.Empty Then
+                    _strCondTipoParcelas = String.Format("   AND ContasReceber.Tipo_Prc IN ({0})", _tiposDeParcelasIN)
+                End If
             End If
 
             Dim _qtdParcelasAtrasadas As Short
@@ -292,8 +295,10 @@ SELECT ParcelaMaisAtrasada.QtdAtrasadas
             If dadosCampanha.AdimplenciaSoEmParcDaCampanha_cd = 1 Then
                 Dim _tiposDeParcelas As String
                 _tiposDeParcelas = BuscarTiposDeParcelasDaCampanhaIN(dadosCampanha.Num_cd)
-                _strCondTipoParcelas = String.Format("AND ContasReceber.Tipo_Prc IN ({0})", _tiposDeParcelas)
-                _strCondRecebidasTipoParcelas = String.Format("AND Recebidas.Tipo_Rec     IN ({0})", _tiposDeParcelas)
+                If _tiposDeParcelas <> String.Empty Then
+                    _strCondTipoParcelas = String.Format("AND ContasReceber.Tipo_Prc IN ({0})", _tiposDeParcelas)
+                    _strCondRecebidasTipoParcelas = String.Format("AND Recebidas.Tipo_Rec     IN ({0})", _tiposDeParcelas)
+                End If
             End If
 
             Dim _qtdDiasAdimplencia As Short
@@ -333,6 +338,10 @@ LEFT JOIN (
 	AND ParcelaMaisAtrasada.Empresa_prc IS NULL	
 GROUP BY RecebidasAdim.Empresa_rec, RecebidasAdim.Obra_Rec, RecebidasAdim.NumVend_Rec
 ", empresa, Replace(obra, "'", "''"), venda, _strCondTipoParcelas, _strCondRecebidasTipoParcelas))
+
+                    If .DefaultView.EOF Then
+                        Return False
+                    End If
 
                     _qtdDiasAdimplencia = .DefaultView.Fields("DiasAdimplente").Value
 
