@@ -358,7 +358,7 @@ Public Class GerDAI
 
 		' Item value DESC and then ValorTotalIPTU DESC decide which row becomes the sale's Reg10
 		' in GerarArquivoDAI. The first three keys keep each sale's rows together.
-		Sql.AppendLine("ORDER BY Vendas.Empresa_ven, Vendas.Obra_Ven, Vendas.Num_Ven, ItensVenda.Produto_Itv,")
+		Sql.AppendLine("ORDER BY Vendas.Empresa_ven, Vendas.Obra_Ven, Vendas.Num_Ven,")
 		Sql.AppendLine("	((ItensVenda.Qtde_Itv * ItensVenda.PrecoProc_Itv) - ItensVenda.ValComissaoDir_Itv) DESC, ")
 		Sql.AppendLine("	ContaTributo.ValorTotalIPTU DESC")
 
