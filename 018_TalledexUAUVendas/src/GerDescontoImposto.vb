@@ -961,6 +961,7 @@ Public Class GerDescontoImposto
                             .CAP = configuracaoImpostosCodigoDeServico.PIS_CAPSERVICO
                             .Aliquota = configuracaoImpostosCodigoDeServico.PorcPIS_csf
                             .HistoricoLancamentoContabil = configuracaoImpostosCodigoDeServico.PIS_historico
+                            valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, configuracaoImpostosCodigoDeServico.TipoImposto_PIS)
                             cimpCalculoPIS = False
                             ' For a CSRF code with NumCimp set, the tax is computed without its
                             ' own minimum. The combined minimum is tested after all taxes.
