@@ -230,6 +230,7 @@ Partial Public Class GerVendaCarteira
             statusProcessamento = True
             Return True
         Catch exErro As Exception
+            strMensagemRetorno = exErro.Message
             statusProcessamento = False
             Return False
         End Try
