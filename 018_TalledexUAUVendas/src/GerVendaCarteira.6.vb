@@ -14,6 +14,8 @@ Imports UAU.VendasProxy.CalculoParcela
 Partial Public Class GerVendaCarteira
     Implements IRenegVendaCarteiraProxy
 
+    Private Shared ReadOnly travaCalculo As New Object
+
     Public Function CalculaParcelas(vendas As List(Of ContasReceberInfo), dataCalculo As Date, ByRef Log As String) As List(Of clsParcelaCalculada)
         Dim retorno As New List(Of clsParcelaCalculada)
         Dim csb As New StringBuilder
@@ -35,6 +37,7 @@ Partial Public Class GerVendaCarteira
         Dim TabelaCalculoVendaCarteira = $"TabelaCalculoVendaCarteira_{Guid.NewGuid.ToString.Replace("-", "_")}"
         Dim listaVendas = String.Join(",", empObrNumven)
 
+        SyncLock travaCalculo
         Try
             ' Results are read back from shared state, so it is reset first; otherwise
             ' installments left from an earlier run would be matched too.
@@ -57,6 +60,11 @@ Partial Public Class GerVendaCarteira
                     retorno.Add(p)
                 End If
             Next
+            csb.Append(ConfiguracaoParcelas.LogValorParcelaShared)
+            If ConfiguracaoParcelas.QuantidadeParcelasErroShared > 0 Then
+                csb.AppendLine().Append($"Parcelas com erro: {ConfiguracaoParcelas.QuantidadeParcelasErroShared}")
+            End If
+            Log = csb.ToString()
         Catch ex As Exception
             Throw
         End Try
@@ -65,6 +73,7 @@ Partial Public Class GerVendaCarteira
         ' Emptied after use so the shared bag does not keep this call's results.
         ConfiguracaoParcelas.ListaParcelasCalculadasShared = New ConcurrentBag(Of IParcelaCalculada)
         calculaParcela = New CalculadorParcela()
+        End SyncLock
         Return retorno
     End Function
 
