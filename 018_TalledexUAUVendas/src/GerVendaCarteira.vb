@@ -575,7 +575,8 @@ Partial Public Class GerVendaCarteira
                                 AND TabReneg.NumParc = parcela.NumParc_vcr
                                 AND TabReneg.NumParcGer = parcela.NumParcGer_vcr
                                 AND TabReneg.Tipo = parcela.Tipo_vcr
-                            WHERE   carteira.IdHistorico_vc IS NULL")
+                            WHERE   carteira.IdHistorico_vc IS NULL
+                                AND parcela.TipoExclusao_vcr IS NULL")
             rst = repVc.ExecuteSql(query.ToString)
 
             ' Only the first returned row decides the result. The query has no ORDER BY, so
