@@ -114,6 +114,7 @@ Namespace Gerenciadores
                     boletoAtual.Salvar()
                 Next
 
+                retorno = True
                 Return retorno
             Catch ex As Exception
                 Throw
