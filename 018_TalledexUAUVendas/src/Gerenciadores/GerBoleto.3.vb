@@ -56,7 +56,7 @@ Namespace Gerenciadores
                 strRetorno = "341" & StrDup(4, "0") & "0" &
                             Space(9) & "2" & cgc.PadLeft(14, "0") & convenio.PadRight(13).Substring(0, 13) &
                             Space(7) & "0" & agencia.PadLeft(4, "0") & Space(1) & StrDup(7, "0") &
-                            conta.PadLeft(5, "0") & Space(1) & digitoConta.PadLeft("0") & nomeEmpresa.PadRight(30).Substring(0, 30) &
+                            conta.PadLeft(5, "0") & Space(1) & digitoConta.PadLeft(1, "0") & nomeEmpresa.PadRight(30).Substring(0, 30) &
                             "BANCO ITAU".PadRight(30) & Space(10) & "1" & Format(Now, "ddMMyyyy") & Format(Now, "HHmmss") &
                             numeroRemessa.PadLeft(6, "0") & "040" & StrDup(5, "0") & Space(20) & Space(49)
 
@@ -72,7 +72,7 @@ Namespace Gerenciadores
 
                 strRetorno = "341" & "0001" & "1" & "D" & "05" & "50" & "030" & Space(1) & "2" & cgc.PadLeft(14, "0") & convenio.PadRight(13).Substring(0, 13) &
                             Space(7) & "0" & agencia.PadLeft(4, "0") & Space(1) & StrDup(7, "0") &
-                            conta.PadLeft(5, "0") & Space(1) & digitoConta.PadLeft("0") & nomeEmpresa.PadRight(30).Substring(0, 30) & Space(40) & endereco.PadRight(30).Substring(0, 30) &
+                            conta.PadLeft(5, "0") & Space(1) & digitoConta.PadLeft(1, "0") & nomeEmpresa.PadRight(30).Substring(0, 30) & Space(40) & endereco.PadRight(30).Substring(0, 30) &
                             numeroEndereco.PadLeft(5, "0") & complemento.PadRight(15).Substring(0, 15) & cidade.PadRight(20).Substring(0, 20) & cep.PadLeft(8, "0") & estado.PadRight(2).Substring(0, 2) &
                             Space(8) & Space(10)
 
@@ -86,12 +86,12 @@ Namespace Gerenciadores
             Try
                 Dim strRetorno As String
 
-                valor *= 100
-                jurosAtraso *= 100
+                valor = Math.Round(valor * 100)
+                jurosAtraso = Math.Round(jurosAtraso * 100)
 
                 strRetorno = "341" & "0001" & "3" & numeroSequencial.PadLeft(5, "0") & "A" & codigoMovimento.PadLeft(3, "0") & StrDup(3, "0") & "341" & "0" & agencia.PadLeft(4, "0") & Space(1) & StrDup(7, "0") &
-                            conta.PadLeft(5, "0") & Space(1) & digitoConta.PadLeft("0") & nome.PadRight(30).Substring(0, 30) & nossoNumero.PadLeft(15, "0") & Space(5) & Format(dataDebito, "ddMMyyyy") & "REA" & StrDup(15, "0") &
-                            valor.ToString.PadLeft(15, "0") & Space(20) & Space(8) & Space(15) & "03" & jurosAtraso.ToString.PadLeft(17, "0") & Space(16) & Space(4) & cgc.PadLeft(14, "0") & Space(10)
+                            conta.PadLeft(5, "0") & Space(1) & digitoConta.PadLeft(1, "0") & nome.PadRight(30).Substring(0, 30) & nossoNumero.PadLeft(15, "0") & Space(5) & Format(dataDebito, "ddMMyyyy") & "REA" & StrDup(15, "0") &
+                            valor.ToString("0").PadLeft(15, "0") & Space(20) & Space(8) & Space(15) & "03" & jurosAtraso.ToString("0").PadLeft(17, "0") & Space(16) & Space(4) & cgc.PadLeft(14, "0") & Space(10)
 
                 Return strRetorno
             Catch ex As Exception
@@ -104,9 +104,9 @@ Namespace Gerenciadores
                 Dim strRetorno As String
 
                 totalDeRegistros = totalDeRegistros + 2
-                valorTotalDebitos *= 100
+                valorTotalDebitos = Math.Round(valorTotalDebitos * 100)
 
-                strRetorno = "341" & "0001" & "5" & Space(9) & totalDeRegistros.ToString.PadLeft(6, "0") & valorTotalDebitos.ToString.PadLeft(18, "0") &
+                strRetorno = "341" & "0001" & "5" & Space(9) & totalDeRegistros.ToString.PadLeft(6, "0") & valorTotalDebitos.ToString("0").PadLeft(18, "0") &
                             StrDup(18, "0") & Space(171) & Space(10)
 
                 Return strRetorno
