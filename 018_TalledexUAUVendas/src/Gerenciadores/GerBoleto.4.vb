@@ -295,7 +295,7 @@ Partial Public Class GerBoleto
             ' reason row.
             Return "INSERT INTO CobrancaPadraoOcorrenciasMotivo(Banco_cpom,TipoCobranca_cpom,CodigoOcorrencia_cpom,Tipo_cpom,CodigoMotivo_cpom,Descricao_cpom) " & vbCrLf &
                    " SELECT CobrancaPadraoOcorrencias.Banco_cpo,CobrancaPadraoOcorrencias.TipoCobranca_cpo,CobrancaPadraoOcorrencias.CodigoOcorrencia_cpo,CobrancaPadraoOcorrencias.Tipo_cpo,  " & vbCrLf &
-                   "      (SELECT ISNULL(MAX(mt.CodigoMotivo_cpom),0) + 1 " & vbCrLf &
+                   "      (SELECT ISNULL(MAX(CAST(mt.CodigoMotivo_cpom AS INT)),0) + 1 " & vbCrLf &
                    "	        FROM CobrancaPadraoOcorrenciasMotivo mt " & vbCrLf &
                    "	       WHERE CobrancaPadraoOcorrencias.Banco_cpo = mt.Banco_cpom  " & vbCrLf &
                    "	         AND CobrancaPadraoOcorrencias.TipoCobranca_cpo = mt.TipoCobranca_cpom " & vbCrLf &
@@ -535,7 +535,7 @@ Partial Public Class GerBoleto
                                                                                         dados.Rows(i)("ValDoc_Bol"),
                                                                                         dados.Rows(i)("CampoLivre_Bol"))
 
-            If String.IsNullOrEmpty(dados.Rows(i)("InstrucaoImp_Bol")) Then
+            If String.IsNullOrEmpty(dados.Rows(i)("InstrucaoImp_Bol").ToString) Then
                 dados.Rows(i)("InstrucaoImp_Bol") = ""
 
             Else
@@ -583,7 +583,7 @@ Partial Public Class GerBoleto
             For Each row As DataRow In dados.Rows
                 ' Any single row missing the free field or our number rejects the whole booklet,
                 ' and the first failure is the message returned.
-                If String.IsNullOrEmpty(row("CampoLivre_Bol")) Or String.IsNullOrEmpty(row("NossoNum_Bol")) Then
+                If String.IsNullOrEmpty(row("CampoLivre_Bol").ToString) Or String.IsNullOrEmpty(row("NossoNum_Bol").ToString) Then
                     Return "O PDF com os boletos informados não será gerado! Eles não possuem os campos Nosso Nº Banco ou Campo livre, necessários para geração do código de barras!"
 
                 End If
