@@ -177,8 +177,8 @@ Partial Public Class GerBoleto
             End If
 
             'Verifica se o desconto é maior q o valor total do Boleto - 1 centavo
-            If Math.Round(somaDesconto) > Math.Round(somaParcelas - valorBoleto, 2) Then
-                Return "O desconto não pode ser maior que R$ " & Format(Math.Round(somaParcelas - valorBoleto, 2) - Math.Round(0.01), "Standard") & ". O desconto máximo desse boleto deve ser [R$ " & Format((Math.Round(somaParcelas - valorBoleto, 2) - Math.Round(0.01)) - Math.Round(somaDesconto), "Standard") & "]"
+            If Math.Round(somaDesconto, 2) > Math.Round(somaParcelas - valorBoleto, 2) Then
+                Return "O desconto não pode ser maior que R$ " & Format(Math.Round(somaParcelas - valorBoleto, 2) - 0.01, "Standard") & ". O desconto máximo desse boleto deve ser [R$ " & Format(Math.Round(somaParcelas - valorBoleto, 2) - 0.01, "Standard") & "]"
             End If
 
             Return String.Empty 'função executada com sucesso
