@@ -57,9 +57,10 @@ Partial Public Class GerBoleto
             Sql.Append(" UPDATE  BoletoHibrido")
             Sql.Append($" Set PixCopiaCola_bhc = '{EscaparAspasSql(qrCode)}'")
             Sql.Append($" from BoletoHibrido")
-            ' The join uses SeuNum and the Pix issuing company, not the bank. Every hybrid row
+            ' The join uses SeuNum, the bank and the Pix issuing company. Every hybrid row
             ' matching the slip with this intermediary id receives the same code.
             Sql.Append($" INNER JOIN   Boleto ON  BoletoHibrido.SeuNum_bhc = Boleto.SeuNum_Bol")
+            Sql.Append($" AND Boleto.Banco_Bol = BoletoHibrido.Banco_bhc")
             Sql.Append($" AND Boleto.Empresa_bol = BoletoHibrido.EmpresaPixEmissor_bhc")
             Sql.Append($" WHERE")
             Sql.Append($" Boleto.IdUnicoIntermediario_bol = '{EscaparAspasSql(id_unico)}'")
@@ -285,6 +286,7 @@ Partial Public Class GerBoleto
                                         ' CStr converts id_unico to text before escaping, whatever
                                         ' its declared type.
                                         Dim id_unico = EscaparAspasSql(CStr(boletoItem.id_unico))
+                                        Dim nossonumero = EscaparAspasSql(CStr(boletoItem.id_hash))
 
                                         Sql.Clear()
 
@@ -292,11 +294,11 @@ Partial Public Class GerBoleto
 
                                         Sql.AppendLine($"UPDATE BoletoConfirmado SET StatusBanco_Bol = 0 WHERE SeuNum_Bol = '{seuNumSql}' AND Banco_Bol = {numBanco};")
 
-                                        Sql.AppendLine($"UPDATE Boleto Set LinhaDigitavel_Bol = '{linhaDigitavel}', NossoNum_bol = '{seuNumSql}', NumDoc_bol = '{seuNumSql}', CodigoDeBarras_bol = '{codigodebarras}'")
+                                        Sql.AppendLine($"UPDATE Boleto Set LinhaDigitavel_Bol = '{linhaDigitavel}', NossoNum_bol = '{nossonumero}', NumDoc_bol = '{nossonumero}', CodigoDeBarras_bol = '{codigodebarras}'")
                                         Sql.AppendLine($" , CampoLivre_bol = '{campolivre}', Carteira_bol = '{numero_da_carteira}', AgCodCed_bol = '{agencia}/{conta}-{digito_da_conta}'")
                                         Sql.AppendLine($" WHERE SeuNum_bol = '{seuNumSql}' AND Banco_bol = {numBanco};")
 
-                                        Sql.AppendLine($"UPDATE BoletoConfirmado Set LinhaDigitavel_Bol = '{linhaDigitavel}', NossoNum_bol = '{seuNumSql}', NumDoc_bol = '{seuNumSql}', CodigoDeBarras_bol = '{codigodebarras}'")
+                                        Sql.AppendLine($"UPDATE BoletoConfirmado Set LinhaDigitavel_Bol = '{linhaDigitavel}', NossoNum_bol = '{nossonumero}', NumDoc_bol = '{nossonumero}', CodigoDeBarras_bol = '{codigodebarras}'")
                                         Sql.AppendLine($" , CampoLivre_bol = '{campolivre}', Carteira_bol = '{numero_da_carteira}', AgCodCed_bol = '{agencia}/{conta}-{digito_da_conta}'")
                                         Sql.AppendLine($" WHERE SeuNum_bol = '{seuNumSql}' AND Banco_bol = {numBanco};")
 
