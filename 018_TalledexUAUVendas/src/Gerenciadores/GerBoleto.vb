@@ -56,7 +56,7 @@ Namespace Gerenciadores
             Dim xmlSerializador As New XMLSerializador
 
             Try
-                Dim xmlDados As New MemoryStream(xmlSerializador.Serializar(Boleto, System.Text.Encoding.UTF8, True).GetBuffer)
+                Dim xmlDados As New MemoryStream(xmlSerializador.Serializar(Boleto, System.Text.Encoding.UTF8, True).ToArray)
                 ' This must be set before Load, or whitespace nodes from the serialized text are
                 ' dropped.
                 xmlDocument.PreserveWhitespace = True
