@@ -88,9 +88,8 @@ Public Class GerCobrancaPix
                 If dadosPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Venda Then
                     rsVenda = gerVenda.ConsultarVenda(empresa:=CShort(parcela.Empresa), obra:=parcela.Obra, numVenda:=parcela.NumeroVenda)
 
-                    ' Both conditions are evaluated with And. Only type 3 sales not marked "E" are
-                    ' blocked.
-                    If rsVenda.Fields("TipoVenda_Ven").Value = 3 And rsVenda.Fields("IntExt_ven").Value <> "E" Then
+                    ' Either condition blocks the sale: settled sales (status 3), or sales not marked "E".
+                    If rsVenda.Fields("Status_Ven").Value = 3 OrElse rsVenda.Fields("IntExt_ven").Value <> "E" Then
                         resultado.Sucesso = False
                         resultado.Mensagem = "Parcelas pertencem a vendas do tipo Interna ou elas estão quitadas"
                         Return resultado
