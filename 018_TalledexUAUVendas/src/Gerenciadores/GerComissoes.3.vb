@@ -4,7 +4,7 @@ Namespace Gerenciadores
 Partial Public Class GerComissoes
 
     ''' <summary>
-    ''' Percentage shares are rounded to cents, and fixed amounts count toward the expected total,
+    ''' Percentage shares are rounded to cents, and only items that generate commission count toward the expected total,
     ''' so the sum can drift from that total by a few cents. That drift is settled after the loop.
     ''' </summary>
     Public Function DistribuirComissaoIntegrantes(parcelamento As List(Of DTOAssistenteVendaParcela), valorComissao As Double, distribuicao As List(Of Comissao.DTOComissaoDistribuicao), parcelamentoDistribuicao As List(Of Comissao.DTOComissaoParcelamento), dataVenda As Date, valorVenda As Double) As List(Of DTOAssistenteVendaComissao)
@@ -30,12 +30,13 @@ Partial Public Class GerComissoes
                     Select Case .Tipo_cob
                         Case Comissao.TipoCobranca.Percentual
                             .ValorCalculado = Math.Round(valorComissao * (.Valor_cob / 100), 2)
+                            If Not .GerarComissao_cob Then valorTotalDescontado -= .ValorCalculado
 
                         Case Comissao.TipoCobranca.Valor
                             .ValorCalculado = .Valor_cob
-                            ' Fixed amounts are added to the expected total, so they are not
-                            ' treated as rounding difference.
-                            valorTotalDescontado += .Valor_cob
+                            ' Fixed amounts that generate commission are added to the expected
+                            ' total, so they are not treated as rounding difference.
+                            If .GerarComissao_cob Then valorTotalDescontado += .Valor_cob
                     End Select
                 End With
 
