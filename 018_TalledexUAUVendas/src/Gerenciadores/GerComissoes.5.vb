@@ -56,13 +56,13 @@ Namespace Gerenciadores
                 dist = parcelas.Where(Function(x) x.FormaLiberacao_cop = enm_FormaDaLiberacao.Entrada _
                                                   AndAlso x.NumParcelaVenda_cop = 0 _
                                                   AndAlso x.TipoPar_cop <> String.Empty) _
-                                                  .GroupBy(Function(c) New With {.FormaLiberacao_cop = c.FormaLiberacao_cop, .TipoPar_cop = c.TipoPar_cop,
-                                                                                 .PorcentParcCom_cop = c.PorcentParcCom_cop, .CodCargo_cop = c.CodCargo_cop,
-                                                                                 .CodHrq_cop = c.CodHrq_cop, .CodPrimeiroIntegrante_cop = c.CodPrimeiroIntegrante_cop,
-                                                                                 .CodStatusEscritura_cop = c.CodStatusEscritura_cop, .NumCom_cop = c.NumCom_cop,
-                                                                                 .NumParcelaVenda_cop = c.NumParcelaVenda_cop, .NumParcel_cop = c.NumParcel_cop,
-                                                                                 .PorcentRec_cop = c.PorcentRec_cop, .ParcelamentoAut_cop = c.ParcelamentoAut_cop,
-                                                                                .TotalComissao = c.TotalComissao}) _
+                                                  .GroupBy(Function(c) New With {Key .FormaLiberacao_cop = c.FormaLiberacao_cop, Key .TipoPar_cop = c.TipoPar_cop,
+                                                                                 Key .PorcentParcCom_cop = c.PorcentParcCom_cop, Key .CodCargo_cop = c.CodCargo_cop,
+                                                                                 Key .CodHrq_cop = c.CodHrq_cop, Key .CodPrimeiroIntegrante_cop = c.CodPrimeiroIntegrante_cop,
+                                                                                 Key .CodStatusEscritura_cop = c.CodStatusEscritura_cop, Key .NumCom_cop = c.NumCom_cop,
+                                                                                 Key .NumParcelaVenda_cop = c.NumParcelaVenda_cop, Key .NumParcel_cop = c.NumParcel_cop,
+                                                                                 Key .PorcentRec_cop = c.PorcentRec_cop, Key .ParcelamentoAut_cop = c.ParcelamentoAut_cop,
+                                                                                Key .TotalComissao = c.TotalComissao}) _
                                                   .Select(Function(cg) New DTOComissaoParcelamento With {
                                                           .FormaLiberacao_cop = cg.Key.FormaLiberacao_cop,
                                                           .TipoPar_cop = cg.Key.TipoPar_cop,
