@@ -251,17 +251,19 @@ Partial Public Class GerComissoes
                             Next
                         End If
 
-                        ' Type and number must match an existing installment. FirstOrDefault
-                        ' returns Nothing otherwise, and the next line fails.
+                        ' Type and number should match an existing installment. When none
+                        ' matches, no link is set.
                         If Not String.IsNullOrEmpty(dParcDist.TipoPar_cop) AndAlso dParcDist.NumParcelaVenda_cop <> 0 Then
                             parcelaProcessada = (From parc As DTOAssistenteVendaParcela In parcelamentoVenda _
                                                  Where parc.NumeroParcela = dParcDist.NumParcelaVenda_cop _
                                                  AndAlso parc.TipoParcela = dParcDist.TipoPar_cop).FirstOrDefault
 
-                            obj.DataPrevistaPagamento = parcelaProcessada.DataVencimento
-                            obj.NumParcelaVinculada = parcelaProcessada.NumeroParcela
-                            obj.NumParcelaGeralVinculada = parcelaProcessada.NumeroParcelaGeral
-                            obj.TipoParcelaVinculada = parcelaProcessada.TipoParcela
+                            If parcelaProcessada IsNot Nothing Then
+                                obj.DataPrevistaPagamento = parcelaProcessada.DataVencimento
+                                obj.NumParcelaVinculada = parcelaProcessada.NumeroParcela
+                                obj.NumParcelaGeralVinculada = parcelaProcessada.NumeroParcelaGeral
+                                obj.TipoParcelaVinculada = parcelaProcessada.TipoParcela
+                            End If
                         Else
                             If Not String.IsNullOrEmpty(dParcDist.TipoPar_cop) Then
                                 ' With only a type, records take installments of that type in
