@@ -392,9 +392,9 @@ Namespace Gerenciadores
                 ' TipoParcela equals TipoPar_cpd. Matching on only one of the two keeps it.
                 parcelasAConsiderar = venda.Parcelas.Where(Function(p) Not parcelasADesconsiderar.Exists(Function(pdc) p.IdCodigo_par = pdc.Num_cpd AndAlso p.TipoParcela = pdc.TipoPar_cpd)).ToList()
 
-                ' Holds the sum of ValorPrincipal over the instalments kept in the step above,
+                ' Holds the sum of ValorPrincipal over the instalments left out in the step above,
                 ' rounded to 2 places. An empty list gives 0.
-                Dim valorParcelasADesconsiderar As Double = Comp.MetodosGerais.ArredN(parcelasAConsiderar.Sum(Function(p) p.ValorPrincipal), 2)
+                Dim valorParcelasADesconsiderar As Double = Comp.MetodosGerais.ArredN(venda.Parcelas.Where(Function(p) parcelasADesconsiderar.Exists(Function(pdc) p.IdCodigo_par = pdc.Num_cpd AndAlso p.TipoParcela = pdc.TipoPar_cpd)).Sum(Function(p) p.ValorPrincipal), 2)
 
                 ' Each step is rounded to 2 places. For example, valorContrato 10000 and a sum of
                 ' 2500.004, rounded to 2500.00, leave 7500.00; at 3 percent that gives 225.00.
