@@ -141,7 +141,7 @@ Namespace Gerenciadores
                 ' parts become one 66.66 control.
                 comControlesConsolidados.AddRange(ConverterDTOComissaoParaInfo(AgruparControlesComissao(ConverterInfoComissaoParaDTO(comissoesAConsolidar))))
 
-                comControlesConsolidados.ForEach(Sub(comControleConsolidacao) controleComissaoRn.Save(False))
+                comControlesConsolidados.ForEach(Sub(comControleConsolidacao) controleComissaoRn.Insert(comControleConsolidacao))
 
             Catch ex As Exception
                 Throw
