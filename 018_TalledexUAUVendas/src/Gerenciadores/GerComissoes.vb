@@ -120,9 +120,9 @@ Partial Public Class GerComissoes
                     comissao.NomeDoCargo = vendedor.Descr_cad
                     comissao.ValorDaComissao = parc.Valor_cpc
                     ' The date comes from the first installment of the same type whose relative
-                    ' term equals NumParc_cpc. NumParc_cpc must be above zero for any installment
-                    ' to match.
-                    comissao.DataPrevistaPagamento = parcelamento.FirstOrDefault(Function(p) parc.NumParc_cpc > 0 And p.PrazoRelativo = parc.NumParc_cpc And p.TipoParcela = parc.TipoPar_cpc).DataVencimento
+                    ' term equals NumParc_cpc. When NumParc_cpc is zero, the first installment of
+                    ' the type is used.
+                    comissao.DataPrevistaPagamento = parcelamento.FirstOrDefault(Function(p) (parc.NumParc_cpc <= 0 OrElse p.PrazoRelativo = parc.NumParc_cpc) AndAlso p.TipoParcela = parc.TipoPar_cpc).DataVencimento
 
                     listaDeComissoes.Add(comissao)
                 End If
@@ -288,7 +288,7 @@ Partial Public Class GerComissoes
 
                             'Validar quantidade mínima de parcelas do contrato
                             If liberacao.TipoPar_cop = String.Empty And liberacao.NumParcelaVenda_cop = 0 Then
-                                qtdParcelasComissao = liberacoes.Select(Function(p) p.FormaLiberacao_cop = 2 AndAlso (p.TipoPar_cop <> String.Empty Or (p.TipoPar_cop = String.Empty AndAlso p.NumParcelaVenda_cop > 0))).Count
+                                qtdParcelasComissao = liberacoes.Where(Function(p) p.FormaLiberacao_cop = 2 AndAlso (p.TipoPar_cop <> String.Empty Or (p.TipoPar_cop = String.Empty AndAlso p.NumParcelaVenda_cop > 0))).Count
 
                                 If qtdParcelasContrato < qtdParcelasComissao Then
 
