@@ -56,9 +56,9 @@ Namespace Gerenciadores
                     ' match. Any other combination would pull installments from other sales or
                     ' snapshots.
                     .Query.Load("AND")
-                    ' The body runs before the end-of-set test. Each pass restores the current row
+                    ' The end-of-set test runs before the body. Each pass restores the current row
                     ' and then advances.
-                    Do
+                    Do Until .DefaultView.EOF
                         ' A fresh instance is needed on every pass. Each column is copied only
                         ' when it is not NULL, so reusing the previous object would carry a value
                         ' from the prior installment into this one. With a fresh instance, a NULL
@@ -145,7 +145,7 @@ Namespace Gerenciadores
                         ' to the next row.
                         CtsRec.Insert(info)
                         .MoveNext()
-                    Loop Until .DefaultView.EOF
+                    Loop
                 End With
             Catch ex As Exception
                 ' A bare Throw rethrows the original exception with its stack trace intact. Any
