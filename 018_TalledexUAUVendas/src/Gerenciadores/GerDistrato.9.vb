@@ -34,9 +34,9 @@ Partial Public Class GerDistrato
             ' The "AND" argument combines every Where condition set above, so the MAX covers only
             ' this sale's history.
             businessEntDistrato.Query.Load("AND")
-            ' When the load returns no row, numbering starts at 1 for this company, project, sale
-            ' and history.
-            If Not businessEntDistrato.DefaultView.EOF Then
+            ' When the load returns no row or a null MAX, numbering starts at 1 for this company,
+            ' project, sale and history.
+            If Not businessEntDistrato.DefaultView.EOF AndAlso Not IsDBNull(businessEntDistrato.GetColumn("NumeroDistrato")) Then
                 ' The next number is one above the highest existing one, so a MAX of 4 gives 5.
                 ' CShort throws OverflowException when the MAX is already 32767.
                 MaxDistrato = CShort(businessEntDistrato.GetColumn("NumeroDistrato") + 1)
@@ -156,7 +156,11 @@ Partial Public Class GerDistrato
         rst = businessEntDistrato.ExecuteSql(sql, Nothing, CommandTypeEnum.adCmdText, 0)
         ' EOF means no cancellation matches the given keys, so there is nothing that could block
         ' the operation. Otherwise True only when the count above is zero.
-        Return rst.EOF OrElse rst.Fields("QtDistrato").Value = 0
+        Try
+            Return rst.EOF OrElse rst.Fields("QtDistrato").Value = 0
+        Finally
+            rst.Close()
+        End Try
     End Function
 
 
