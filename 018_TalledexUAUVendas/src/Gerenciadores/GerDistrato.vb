@@ -40,6 +40,7 @@ Partial Public Class GerDistrato
         Dim sStatusDistratoDesejado As Short
         Dim viVendaWebhook As New Comp.GerVenda
         Dim webHookStatusEnviado As Boolean = False
+        Dim transacaoConfirmada As Boolean = False
 
         ' Every manager called below uses this same per-thread transaction, so one rollback or
         ' commit covers all of their writes.
@@ -252,6 +253,7 @@ Partial Public Class GerDistrato
             ' Commit happens before any webhook, so listeners never see data that a later rollback
             ' could undo.
             _ebllTransaction.CommitTransaction()
+            transacaoConfirmada = True
 
             ' Fires after the commit whether or not any unit changed.
             viVendaWebhook.DispararWebhookStatusVenda(Empresa, Obra, NumeroVenda)
@@ -277,6 +279,7 @@ Partial Public Class GerDistrato
             Return True
 
         Catch ex As Exception
+            If transacaoConfirmada Then Return True
             _ebllTransaction.RollbackTransaction()
             ' Fires even after a rollback, so listeners receive the sale's unchanged status. The
             ' exception then propagates.
