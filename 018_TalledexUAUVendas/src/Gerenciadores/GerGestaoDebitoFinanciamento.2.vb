@@ -66,9 +66,10 @@ Partial Public Class GerGestaoDebitoFinanciamento
                 ' one equal the last six of the searched number. Example: a stored "0001234567"
                 ' gives "123456" and matches a searched number ending in "123456".
                 .AppendLine("WHERE ( Vendas.ContratoCEF_ven = @Contrato OR LEFT(RIGHT(Vendas.ContratoCEF_ven, 7), 6) = RIGHT(@Contrato, 6)) ")
+                .AppendLine("  AND Vendas.Empresa_ven = @Empresa")
                 .AppendLine("  AND Vendas.Status_Ven IN (0, 3)")
-                ' The company parameter only scopes that exclusion. The outer filter selects
-                ' matching sales of any company with status 0 or 3.
+                ' The company parameter scopes that exclusion and the outer filter, which selects
+                ' matching sales of this company with status 0 or 3.
                 .AppendLine("  AND VendasRuins.Empresa_ven IS NULL")
             End With
             customDAO.LoadFromSqlRepository(strSql.ToString)
