@@ -252,6 +252,7 @@ Namespace Gerenciadores
                     Dim tManager As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
                     Dim gerAnexos As New Comp.GerAnexo()
                     tManager.BeginTransaction()
+                    Try
 
                     'Histórico da Venda
                     gerVendaComp.GerenciarGravacaoHistVenda(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, paramsDto.Usuario, Date.Now, Date.Now, 4, -1, 0, 0, 0, False, Date.MinValue, Date.MinValue)
@@ -268,6 +269,10 @@ Namespace Gerenciadores
                     AtualizarVendaReconhecimentoFinanceiro(paramsDto)
 
                     tManager.CommitTransaction()
+                    Catch
+                        tManager.RollbackTransaction()
+                        Throw
+                    End Try
 
                     ' This runs after the commit, so no webhook goes out for a change that did not
                     ' commit. The flag is set only when the status was changed or the
