@@ -188,9 +188,10 @@ Namespace Gerenciadores
 
                 Dim valorTotalItemVendaAtual As Double = 0
                 Dim contadorEnumPersonalizacao As Integer = 0
-                ' This holds the number of destination units, not a money value. It is compared
-                ' with the counter to spot the last unit.
+                ' This holds the number of destination units, not a money value. It is not used
+                ' to decide which item takes the remainder.
                 Dim valorTotalItemVendaOriginal As Integer = paramsVendaDto.PersonalizacoesDestino.Count
+                Dim ultimoItemVenda As DTOAssistenteVendaItemVenda = Nothing
 
                 'Para cada unidade
                 For Each rep As UnidadePerInfo In paramsVendaDto.PersonalizacoesDestino
@@ -237,11 +238,6 @@ Namespace Gerenciadores
                         itemVenda.Quantidade = 1
                         valorTotalItemVendaAtual = valorTotalItemVendaAtual + itemVenda.Preco
 
-                        'Ajuste a última parcela de acordo com o valor original da venda
-                        If contadorEnumPersonalizacao = valorTotalItemVendaOriginal AndAlso valorTotalItemVendaAtual <> paramsVendaDto.Valor Then
-                            itemVenda.Preco += (paramsVendaDto.Valor - valorTotalItemVendaAtual)
-                        End If
-
                         ' Contract and item come from the product's planning. When there is none,
                         ' both stay unset.
                         Dim repPlanProd As New PlanProd
@@ -257,9 +253,15 @@ Namespace Gerenciadores
                         itemVenda.UnicaUnidadeDimob = 0
 
                         dtoVenda.AdicionarItemVenda(itemVenda)
+                        ultimoItemVenda = itemVenda
 
                     End If
                 Next
+
+                'Ajuste a última parcela de acordo com o valor original da venda
+                If ultimoItemVenda IsNot Nothing AndAlso valorTotalItemVendaAtual <> paramsVendaDto.Valor Then
+                    ultimoItemVenda.Preco += (paramsVendaDto.Valor - valorTotalItemVendaAtual)
+                End If
 
             Catch ex As Exception
                 Throw
@@ -372,6 +374,7 @@ Namespace Gerenciadores
                 builder.AppendLine(vbTab & " ON ItensVenda.Empresa_itv = UnidadePer.Empresa_unid ")
                 builder.AppendLine(vbTab & "AND ItensVenda.Produto_Itv = UnidadePer.Prod_unid ")
                 builder.AppendLine(vbTab & "AND ItensVenda.CodPerson_Itv = UnidadePer.NumPer_unid ")
+                builder.AppendLine(vbTab & "AND ItensVenda.Obra_Itv = UnidadePer.Obra_unid ")
                 builder.AppendLine("WHERE Identificador_unid IS NOT NULL ")
                 builder.AppendLine($"  AND ItensVenda.Empresa_itv = {paramsDto.EmpresaVendaPrincipal} ")
                 builder.AppendLine($"  AND ItensVenda.Obra_Itv = '{Replace(paramsDto.ObraVendaPrincipal, "'", "''")}'")
