@@ -334,8 +334,7 @@ Namespace Gerenciadores
         ''' <summary>
         ''' Returns each (Conta_cv, NovaConta_cv) pair once, taken from links with no exclusion
         ''' date. Empresa_cv and Banco_cv are not part of the key, so the same pair under two
-        ''' companies appears only once. Any failure returns an empty list, and matching then goes
-        ''' ahead with no linked accounts.
+        ''' companies appears only once. Any failure is passed on to the caller.
         ''' </summary>
         Private Function BuscarContaVinculada() As List(Of Tuple(Of String, String))
             Dim listaVinculos As New List(Of Tuple(Of String, String))()
@@ -373,7 +372,7 @@ Namespace Gerenciadores
                 Return listaVinculos
 
             Catch ex As Exception
-                Return New List(Of Tuple(Of String, String))
+                Throw
             End Try
         End Function
 #End Region
