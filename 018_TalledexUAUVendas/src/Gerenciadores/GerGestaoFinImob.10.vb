@@ -51,9 +51,14 @@ Partial Public Class GerGestaoFinImob
 				strSql.AppendLine("SELECT 0 AS VALOR")
 			Else
 				strSubSelectReajuste.Clear()
-				' The filter is built from the current row, which is the first row returned. It
-				' narrows the readjustment to that installment's number, type and general number.
-				strSubSelectReajuste.Append(String.Format(" AND NumParc_Prc = {0} AND Tipo_Prc = '{1}' AND NumParcGer_Prc = {2}", rec.Fields("NumParc_Prc").Value, TextoSql(rec.Fields("Tipo_Prc").Value), rec.Fields("NumParcGer_Prc").Value))
+				' The filter is built from every row returned. It narrows the readjustment to
+				' those installments' numbers, types and general numbers.
+				Dim filtrosParcelas As New List(Of String)
+				Do While Not rec.EOF
+					filtrosParcelas.Add(String.Format("(NumParc_Prc = {0} AND Tipo_Prc = '{1}' AND NumParcGer_Prc = {2})", rec.Fields("NumParc_Prc").Value, TextoSql(rec.Fields("Tipo_Prc").Value), rec.Fields("NumParcGer_Prc").Value))
+					rec.MoveNext()
+				Loop
+				strSubSelectReajuste.Append(String.Format(" AND ({0})", String.Join(" OR ", filtrosParcelas.ToArray())))
 
 				proximaData = RetornaProximaDataDeVencimento(empresa, obra)
 
@@ -64,7 +69,7 @@ Partial Public Class GerGestaoFinImob
 					' Rounds to two places and swaps the decimal comma for a dot, so the value
 					' reads as a SQL numeric literal under a comma culture. For example, 1234,5678
 					' becomes 1234.57.
-					strSql.AppendLine(String.Format(" SELECT {0} As Valor", Comp.MetodosGerais.ArredN(CDbl(dt.Rows(i).Item("ValorReaj")), 2).ToString.Replace(",", ".")))
+					strSql.AppendLine(String.Format("{0} SELECT {1} As Valor", If(i > 0, " UNION ALL", ""), Comp.MetodosGerais.ArredN(CDbl(dt.Rows(i).Item("ValorReaj")), 2).ToString.Replace(",", ".")))
 				Next
 			End If
 		Else
@@ -380,6 +385,7 @@ Partial Public Class GerGestaoFinImob
 					strSQL.AppendLine("    AND Vendas.DataAssinatura_vfi IS NOT NULL ")
 				Case 1 'Somente não assinados
 					strSQL.AppendLine("    AND Vendas.DataAssinatura_vfi IS NULL ")
+					strSQL.AppendLine("    AND NOT EXISTS (SELECT 1 FROM VendasFinanciamentoImobiliario WHERE Empresa_vfi = Vendas.Empresa_ven AND Obra_vfi = Vendas.Obra_Ven AND NumVen_vfi = Vendas.Num_Ven AND DataAssinatura_vfi IS NOT NULL) ")
 			End Select
 
 			' A venda of 0, the default, means every sale of the company and project.
