@@ -220,7 +220,7 @@ Namespace Gerenciadores
                             , Valor_Prc                          AS ValorPrincipal
                             , Status_Prc
                             , EmBanco_Prc
-                            , Origem_Prc                         AS NumeroParcelaGeral
+                            , Origem_Prc
                             , Cliente_Prc                        AS codigoCliente
                             , DataPror_Prc                       AS DataProrrogacao
                             , JurosParc_Prc * 100                AS TaxaPrimeiroJuros
@@ -334,7 +334,7 @@ Namespace Gerenciadores
 
                 ' Truncates to two decimals toward negative infinity instead of rounding. For
                 ' example, 12.349 becomes 12.34, and -12.341 becomes -12.35.
-                Return (System.Math.Floor((valor) * System.Math.Pow(10, 2)) / System.Math.Pow(10, 2))
+                Return CDbl(System.Math.Floor(CDec(valor) * 100D) / 100D)
 
             Catch ex As Exception
                 Throw
