@@ -83,6 +83,8 @@ Public Class GerIntegraCartaoNTK
                                 "Verifique o acesso à internet ou a URL de integração cadastrada em: menu Vendas/Shopping >> Meios de pagamento com cartão >> Config. integração. "
 
 
+        Finally
+            client.Dispose()
         End Try
 
         Return resultado
@@ -142,6 +144,8 @@ Public Class GerIntegraCartaoNTK
                 resultado = AnalisaResultadoPag(resp)
             Catch ex As Exception
                 resultado.Sucesso = False
+            Finally
+                client.Dispose()
             End Try
 
             Return resultado
@@ -247,6 +251,8 @@ Public Class GerIntegraCartaoNTK
             Return PagExt
         Catch ex As Exception
             Throw
+        Finally
+            client.Dispose()
         End Try
     End Function
 
@@ -296,7 +302,7 @@ Public Class GerIntegraCartaoNTK
                 If (ex.InnerException IsNot Nothing) Then
                     ' The checks run left to right and stop at the first HResult that matches; any
                     ' other error keeps the outer exception's HResult with the inner message.
-                    If (ex.InnerException.HResult = -2146233088 OrElse ex.InnerException.InnerException.HResult = -2146233079 OrElse ex.InnerException.InnerException.InnerException.HResult = -2146233087) Then
+                    If (ex.InnerException.HResult = -2146233088 OrElse If(ex.InnerException.InnerException?.HResult, 0) = -2146233079 OrElse If(ex.InnerException.InnerException?.InnerException?.HResult, 0) = -2146233087) Then
                         mensagemErro += $" Verifique se a URL, o número do terminal ou a referência estão cadastrados corretamente. URL {UrlIntegracao}, terminal {idTerminal}, referência {ref}."
                     Else
                         mensagemErro += $" {ex.HResult} - {ex.InnerException.Message}"
@@ -308,8 +314,8 @@ Public Class GerIntegraCartaoNTK
 
             JsonResp = result.Content.ReadAsStringAsync().Result
 
-            ' A 200 with no sale intents, or any status other than 200 and 403, returns an empty
-            ' IntencaoVenda, and mensagemErro stays as the caller passed it.
+            ' A 200 with no sale intents returns an empty IntencaoVenda, and mensagemErro stays as
+            ' the caller passed it. Any status other than 200 also fills mensagemErro.
             If result.StatusCode = HttpStatusCode.OK Then
                 resp = DeserializeObject(Of Cartao.ResultadoPagamento)(JsonResp)
                 If (resp.IntencoesVendas.Length > 0) Then
@@ -317,6 +323,8 @@ Public Class GerIntegraCartaoNTK
                 End If
             ElseIf result.StatusCode = HttpStatusCode.Forbidden Then
                 mensagemErro = "A solicitação não pode ser concluída, verificar com a operadora de cartão."
+            Else
+                mensagemErro = $"Ocorreu erro! {CInt(result.StatusCode)} - {JsonResp}"
             End If
 
             Return intencao
@@ -338,6 +346,8 @@ Public Class GerIntegraCartaoNTK
                 Return intencao
             End If
             Throw
+        Finally
+            client.Dispose()
         End Try
     End Function
 
@@ -391,6 +401,8 @@ Public Class GerIntegraCartaoNTK
 
 
             Throw
+        Finally
+            client.Dispose()
         End Try
 
 
@@ -458,6 +470,8 @@ Public Class GerIntegraCartaoNTK
                                   "Verifique o acesso à internet ou a URL de integração cadastrada em: menu Vendas/Shopping >> Meios de pagamento com cartão >> Config. integração. "
 
 
+        Finally
+            client.Dispose()
         End Try
 
 
@@ -481,8 +495,8 @@ Public Class GerIntegraCartaoNTK
         Dim result As New ResultadoExecucao
 
         Try
-            ' Starts as success and only turns False when a cancel fails. The loop keeps going
-            ' after a failure and collects one message per failed reference.
+            ' Starts as success and only turns False when a lookup or cancel fails. The loop keeps
+            ' going after a failure and collects one message per failed reference.
             result.Sucesso = True
             UrlIntegracao = geradordConfig.ConsultarConfigGerais("ConfGeral", "WConfigIntegracaoCartao", "")
 
@@ -490,9 +504,15 @@ Public Class GerIntegraCartaoNTK
             ' cancelled once, in ascending order. For example, entries with references 5, 3, 5
             ' give two lookups: 3, then 5.
             For Each ref In formaPgto.Cartao.OrderBy(Function(cartoes) cartoes.NumReferencia).GroupBy(Function(cartoes) cartoes.NumReferencia, Function(NumRef, grupoCartao) New With {.NumRef = NumRef, .grupoCartao = grupoCartao, .Count = grupoCartao.Count}).OrderBy(Function(a) a.NumRef)
-                ' No error text is passed here. A failed or empty lookup returns a fresh
-                ' IntencaoVenda, and only a positive Id reaches the cancel call.
-                intencaoVendaGeral = ConsultaIntencaoVendaPorRef(codigoTerminal, ref.NumRef, chaveIntegracao)
+                ' A failed lookup adds its error text and marks the result as failed. A failed or
+                ' empty lookup returns a fresh IntencaoVenda, and only a positive Id reaches the
+                ' cancel call.
+                Dim erroConsulta As String = String.Empty
+                intencaoVendaGeral = ConsultaIntencaoVendaPorRef(codigoTerminal, ref.NumRef, chaveIntegracao, erroConsulta)
+                If Not String.IsNullOrEmpty(erroConsulta) Then
+                    result.AddMensagem(erroConsulta)
+                    result.Sucesso = False
+                End If
                 If intencaoVendaGeral.Id > 0 Then
                     dadosCancelar.intencaoVendaId = intencaoVendaGeral.Id
                     dadosCancelar.terminalId = codigoTerminal
@@ -583,6 +603,8 @@ Public Class GerIntegraCartaoNTK
                                   "Verifique o acesso à internet ou a URL de integração cadastrada em: menu Vendas/Shopping >> Meios de pagamento com cartão >> Config. integração. "
 
 
+        Finally
+            client.Dispose()
         End Try
         Return resultado
 
@@ -627,12 +649,11 @@ Public Class GerIntegraCartaoNTK
 
             Else
                 Select Case (r.StatusCode)
-                    ' 402 and 403 leave mensagemErro untouched, so the caller sees no error text
-                    ' and gets the empty IntencaoPedido created above.
+                    ' 402 and 403 point the caller to the card operator.
                     Case HttpStatusCode.PaymentRequired
-
+                        mensagemErro = "A solicitação não pode ser concluída, verificar com a operadora de cartão." & ControlChars.NewLine & ControlChars.NewLine & "Mensagem do serviço: " & result
                     Case HttpStatusCode.Forbidden
-
+                        mensagemErro = "A solicitação não pode ser concluída, verificar com a operadora de cartão." & ControlChars.NewLine & ControlChars.NewLine & "Mensagem do serviço: " & result
                     Case HttpStatusCode.Unauthorized
                         mensagemErro = "Acesso negado à chave de acesso de integração NTK: " & key & "." & ControlChars.NewLine & ControlChars.NewLine &
                                        "Verifique a chave cadastrada no estabelecimento em: menu Vendas/Shopping >> Meios de pagamento com cartão >> Manutenção de estabelecimento. " & ControlChars.NewLine & ControlChars.NewLine &
@@ -649,6 +670,8 @@ Public Class GerIntegraCartaoNTK
                     Case HttpStatusCode.InternalServerError
                         ' A 500 passes the service body through as the whole message.
                         mensagemErro = result
+                    Case Else
+                        mensagemErro = "A solicitação não pode ser concluída. Mensagem do serviço: " & result
                 End Select
 
             End If
@@ -658,6 +681,8 @@ Public Class GerIntegraCartaoNTK
                            "Verifique o acesso à internet ou a URL de integração cadastrada em: menu Vendas/Shopping >> Meios de pagamento com cartão >> Config. integração. "
 
 
+        Finally
+            client.Dispose()
         End Try
 
         Return intencaoPedido
@@ -752,6 +777,8 @@ Public Class GerIntegraCartaoNTK
                                   "Verifique o acesso à internet ou a URL de integração cadastrada em: menu Vendas/Shopping >> Meios de pagamento com cartão >> Config. integração. "
 
 
+        Finally
+            client.Dispose()
         End Try
 
         Return resultado
@@ -780,15 +807,13 @@ Public Class GerIntegraCartaoNTK
 
             mensagemErro = String.Empty
 
-            ' This guards against an order response with no Pedido. Non-OK statuses that
-            ' ConsultarPedidoDeRecebimento leaves without a message still return the object
-            ' created before the call.
+            ' This guards against an order response with no Pedido.
             If Not IsNothing(intencaoPedido.Pedido) Then
                 For Each intencao In intencaoPedido.Pedido.IntencoesVenda
                     intencaoVendaGeral = ConsultarIntencaoVendaPorId(intencao.Id, key)
                     ' Only the first external payment of each sale intent is compared, and both
-                    ' the NSU and the authorization code must match.
-                    If intencaoVendaGeral.PagamentosExternos(0).NsuTid = nsu AndAlso intencaoVendaGeral.PagamentosExternos(0).Autorizacao = codigoAutorizacao Then
+                    ' the NSU and the authorization code must match. Intents without one are skipped.
+                    If intencaoVendaGeral.PagamentosExternos IsNot Nothing AndAlso intencaoVendaGeral.PagamentosExternos.Any() AndAlso intencaoVendaGeral.PagamentosExternos(0).NsuTid = nsu AndAlso intencaoVendaGeral.PagamentosExternos(0).Autorizacao = codigoAutorizacao Then
                         resultado = CancelarPagCartao(New DadosCancelarPagamento With {.aguardarTefIniciarTransacao = False, .intencaoVendaId = intencao.Id, .senhaTecnica = senha, .terminalId = codTerminal}, key)
                         ' Only the first matching sale intent is cancelled. If nothing matches,
                         ' resultado is returned as it was created.
