@@ -335,7 +335,8 @@ Public Class GerParcelasNoTempo
             Try
                 objTabelas.CriarTabelaReceberRecebidaParcelas(infoRecRec.NomeTabela_rrcp, True, NomeBD)
             Catch ex As Exception
-                ExcluirDadosReceberRecebidaParam(infoParametro.Num_rrcp, NomeBD)
+                ExcluirDadosReceberRecebidaParam(NumParametro, NomeBD)
+                Throw
             End Try
 
             Return infoRecRec
@@ -647,7 +648,9 @@ Public Class GerParcelasNoTempo
                 Else
                     If classeTabelas.ExisteTabela(NomeTabela, NomeBD) Then
                         ' Exclui apenas as parcelas que vão ser recalculadas
-                        ExcuirDadosQueSeraoRecalculados(NomeBD, NomeTabela, EmpresaObra, FiltroComplementar)
+                        For Each eo As String In EmpresaObra.Split(",")
+                            ExcuirDadosQueSeraoRecalculados(NomeBD, NomeTabela, eo, FiltroComplementar)
+                        Next
                     Else
                         ' Aqui a tabela não existe e será criada antes da gravação das obras
                         classeTabelas.CriarTabelaReceberRecebidaParcelas(NomeTabela, False, NomeBD)
