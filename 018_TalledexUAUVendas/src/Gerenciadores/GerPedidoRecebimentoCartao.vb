@@ -502,6 +502,9 @@ Public Class GerPedidoRecebimentoCartao
                 recebimento = New DTOs.Recebimento.DTORecebimentoSimplificado()
                 'Valor total em aberto
                 ValorEmAberto = ConsultarValorEmAbertoDoPedido(pedido.Id, empresa, obra)
+                If i > 0 Then
+                    pedidosrecebimento = BuscarParcelasEmAbertoPedidoRecebimento(pedido.Id, empresa, obra)
+                End If
                 ' ValorRef adds up the ValorFinal of every paid intention dated on this day. It is
                 ' the amount posted for the date, not the sum of the split card installments.
                 For ValorArray = 0 To UBound(dataRec) Step 2
@@ -514,9 +517,9 @@ Public Class GerPedidoRecebimentoCartao
                 For Each item As DTOs.Recebimento.DTOCartao In parcelasRecebimento.Cartao
                     If datas(i).Data = item.DataRecebimento Then
                         item.NumControle = h
-                        ' Modalidade is read from the current row of the open rows.
-                        ' PreencherParcelasDoPedido moves that recordset to EOF during the first
-                        ' pass.
+                        ' Modalidade is read from the current row of the open rows. They are
+                        ' loaded again for each later date, because PreencherParcelasDoPedido
+                        ' leaves them at EOF.
                         item.Modalidade = pedidosrecebimento.Modalidade_pr
                         h += 1
                         dataPedido.Cartao.Add(item)
@@ -758,7 +761,7 @@ Public Class GerPedidoRecebimentoCartao
                         resultadoAlcada = alcada.ValidaAlcadaUsuario(dtoPedido.Empresa, dtoPedido.Obra, String.Empty, String.Empty, percDesconto, usuarioLogado, Comp.GerAlcada.EnumTipoAlcada.DescontoEmRecebimentoDeParcelas, 0)
                     End Using
                     If Not resultadoAlcada.Sucesso Then
-                        Return resultadoValidacao
+                        Return resultadoAlcada
                     End If
                 End If
                 'Verifica se o valor do desconto de antecipação é maior que o máximo permitido
@@ -1071,9 +1074,8 @@ Public Class GerPedidoRecebimentoCartao
         Dim sql = "SELECT TOP (1) [Origem_pr]
   FROM [UAU1006Intermediario].[dbo].[PedidosRecebimento]
   WHERE NumVend_pr = " & numeroVenda.ToString
-        mPedidosRecebimento.ExecuteSql(sql, Nothing, CommandTypeEnum.adCmdText, 0)
-        mPedidosRecebimento.LoadAll()
-        Return mPedidosRecebimento.Origem_pr
+        Dim rsOrigem As Recordset = mPedidosRecebimento.ExecuteSql(sql, Nothing, CommandTypeEnum.adCmdText, 0)
+        Return rsOrigem.Fields("Origem_pr").Value
     End Function
 
     ''' <summary>
