@@ -67,9 +67,9 @@ Partial Public Class GerRecebidasPontuacaoDesconto
                         listaParcelasPorVenda = BuscarParcelasQueFazemParteDaCampanhaDeDesconto(listaDescontosDaVenda, numeroDaCampanha)
                         If listaParcelasPorVenda.Count > 0 Then
                             listaDescontosComSubstituicao = MontarListaDeParcelasRecebidasDaVenda(listaParcelasPorVenda, RecebimentosNovos.DataRecebimento, RecebimentosNovos.DataDeCorrecao, RecebimentosNovos.RecebimentoAntecipado, formaPagamento)
+                            listaDescontosDaUltimaParcela = listaDescontosDaUltimaParcela.Concat(listaDescontosComSubstituicao).ToList()
+                            listaDescontosComSubstituicao.ForEach(Sub(item) item.CodigoCampanhaDesconto = numeroDaCampanha)
                         End If
-                        listaDescontosDaUltimaParcela = listaDescontosDaUltimaParcela.Concat(listaDescontosComSubstituicao).ToList()
-                        listaDescontosDaUltimaParcela.ForEach(Sub(item) item.CodigoCampanhaDesconto = numeroDaCampanha)
                     End If
                 Next
                 Return RetornarListaDasParcelasOriginaisModificadas(listaDescontosOriginais, listaDescontosDaUltimaParcela)
@@ -139,8 +139,8 @@ Partial Public Class GerRecebidasPontuacaoDesconto
                     listaParcelasPorVenda = BuscarParcelasQueFazemParteDaCampanhaDeDescontoDinamico(listaDescontosDaVenda, campanhas)
                     If listaParcelasPorVenda.Count > 0 Then
                         listaDescontosComSubstituicao = RetornarListaDeParcelasPontuacaoDescontoDinamico(listaParcelasPorVenda, RecebimentosNovos.DataRecebimento, RecebimentosNovos.DataDeCorrecao, RecebimentosNovos.RecebimentoAntecipado, formaPagamento)
+                        listaDeParcelasPontuacaoDesconto = listaDeParcelasPontuacaoDesconto.Concat(listaDescontosComSubstituicao).ToList()
                     End If
-                    listaDeParcelasPontuacaoDesconto = listaDeParcelasPontuacaoDesconto.Concat(listaDescontosComSubstituicao).ToList()
                 Next
                 Return RetornarListaDasParcelasOriginaisModificadas(listaDescontosDaUltimaParcela, listaDeParcelasPontuacaoDesconto)
             Else
@@ -223,10 +223,10 @@ Partial Public Class GerRecebidasPontuacaoDesconto
         Dim numeroCampanhaPorEmpresaObra As NumeroCampanhaPorEmpresaObra
         Try
 
-            ' A lookup that found no campaign is stored with number 0 too, so it is not queried
-            ' again for the same key.
-            If ListaDeNumeroCampanhaEmpresaObra.Where(Function(itn) itn.Empresa = empresa And itn.Obra = obra And itn.DataRecebimento = dataDeRecebimento).Count > 0 Then
-                numeroCampanhaPorEmpresaObra = ListaDeNumeroCampanhaEmpresaObra.Where(Function(itn) itn.Obra = obra And itn.Empresa = empresa).First
+            ' A lookup that found no campaign is stored with number 0 too; only entries with a
+            ' number are read back, since dynamic entries also hold 0.
+            If ListaDeNumeroCampanhaEmpresaObra.Where(Function(itn) itn.Empresa = empresa And itn.Obra = obra And itn.DataRecebimento = dataDeRecebimento And itn.NumeroCampanha > 0).Count > 0 Then
+                numeroCampanhaPorEmpresaObra = ListaDeNumeroCampanhaEmpresaObra.Where(Function(itn) itn.Empresa = empresa And itn.Obra = obra And itn.DataRecebimento = dataDeRecebimento And itn.NumeroCampanha > 0).First
 
                 numeroDaCampanha = numeroCampanhaPorEmpresaObra.NumeroCampanha
             Else
