@@ -50,7 +50,8 @@ Partial Public Class GerRecebidasPontuacaoDesconto
             Else
                 ' With no campaign number given, the first campaign code of the first incoming
                 ' instalment is used. This throws if that list is empty.
-                campanhaDesconto.LoadByPrimaryKey(parcelaInformacaoGeral.CodigoCampanhaDescontoList(0))
+                numeroDaCampanhaDeDesconto = parcelaInformacaoGeral.CodigoCampanhaDescontoList(0)
+                campanhaDesconto.LoadByPrimaryKey(numeroDaCampanhaDeDesconto)
             End If
 
             ' Existing and incoming instalments are scored together in due-date order. NumParc
