@@ -309,8 +309,8 @@ Namespace Gerenciadores
         Private Function BuscarParcelasDevolvidasNaVenda(empresa As Short, obra As String, numVenda As Integer) As List(Of ParcelasCampanhaDevolvidasInfo)
 
             ' Loads the sale's instalments already returned after scoring, with the obra
-            ' uppercased for the query. No rows or any failure give an empty list, and then no
-            ' instalment counts as returned.
+            ' uppercased for the query. No rows give an empty list, and then no
+            ' instalment counts as returned; errors go to the caller.
             Try
                 Dim itens As New ParcelasCampanhaDevolvidas
                 Dim strSql = $"DECLARE @Empresa       AS SMALLINT      ; SET @Empresa      = {empresa}       ;
@@ -331,7 +331,7 @@ Namespace Gerenciadores
                     Return itens.GetToList(Of ParcelasCampanhaDevolvidasInfo)
                 End If
             Catch ex As Exception
-                Return New List(Of ParcelasCampanhaDevolvidasInfo)
+                Throw
             End Try
 
         End Function
