@@ -531,9 +531,9 @@ Namespace Gerenciadores
                 End If
 
             Catch ex As Exception
-                ' Any failure, including a Nothing Obra_pcd or Tipo_pcd reaching ToUpper, yields
-                ' an empty string and the inserts are skipped.
-                Return String.Empty
+                ' Any failure, including a Nothing Obra_pcd or Tipo_pcd reaching ToUpper, is
+                ' raised to the caller.
+                Throw
             End Try
 
         End Function
