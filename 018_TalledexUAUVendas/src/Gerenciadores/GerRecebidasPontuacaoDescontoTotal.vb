@@ -27,6 +27,7 @@ Partial Public Class GerRecebidasPontuacaoDesconto
 
             Dim campanhaDesconto As New Repositorio.CampanhaDesconto
             campanhaDesconto.LoadByPrimaryKey(numeroDaCampanhaVigente)
+            pontuaAtrasadas = CBool(campanhaDesconto.PontuaAtrasadas_cd)
 
             If pontuaAtrasadas And campanhaDesconto.PontuaAtrasadas_cd Then
                 listaDeParcelasPontuacaoDesconto = Me.RetornarParcelasRecebidasPontuacaoDescontoEmAberto(
@@ -201,8 +202,7 @@ Partial Public Class GerRecebidasPontuacaoDesconto
             Dim recordsetDesconto = contasReceber.LoadSqlRecordset(strSqlSelect.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
             With recordsetDesconto
 
-                ' When nothing matches, the DTO is returned with only its defaults set. Nothing is
-                ' returned only from the Catch block.
+                ' When nothing matches, the DTO is returned with only its defaults set.
                 If Not .EOF Then
 
                     dtoParc.Empresa = .Fields("Empresa_prc").Value
@@ -225,9 +225,8 @@ Partial Public Class GerRecebidasPontuacaoDesconto
             Return dtoParc
 
         Catch ex As Exception
-            ' Any failure while building or running the query yields Nothing rather than an
-            ' exception.
-            Return Nothing
+            ' Any failure while building or running the query is passed on to the caller.
+            Throw
         End Try
 
     End Function
@@ -311,7 +310,7 @@ Partial Public Class GerRecebidasPontuacaoDesconto
             Return dtoParc
 
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
 
     End Function
