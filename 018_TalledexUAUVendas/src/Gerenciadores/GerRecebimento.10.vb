@@ -264,10 +264,13 @@ Partial Public Class GerRecebimento
                 numVendas = ParcelaRecebida.NumVenda
             Next
 
-            ' Unlike the other loops, this one has no early exit, so it runs for every parcel in
-            ' the list. TotalResiduo keeps its receivables and only had the residue value updated
+            ' Like the other loops, this one stops at the first parcel with nothing received.
+            ' TotalResiduo keeps its receivables and only had the residue value updated
             ' above.
             For Each ParcelaRecebida As DTORecebimentoParcela In DTOAssistenteRecebimento.Parcelas
+                If Not ParcelaRecebida.ValorLiquidoReceber = ParcelaRecebida.ValorLiquidoRecebido And ParcelaRecebida.ValorLiquidoRecebido = 0.0 Then
+                    Exit For
+                End If
                 If DTOAssistenteRecebimento.TipoRecebimento <> EnumeradoresVenda.TipoRecebimento.TotalResiduo Then
                     ExcluirDadosContasReceber(DTOAssistenteRecebimento.Empresa, ParcelaRecebida.Obra, ParcelaRecebida.NumVenda, ParcelaRecebida.NumParc,
                                       ParcelaRecebida.TipoParc, ParcelaRecebida.NumParcGer)
@@ -472,8 +475,8 @@ Partial Public Class GerRecebimento
 
                     '# Status de recebimento pra cada parcela recebida
                     For Each item As DTORecebimentoParcela In DTOAssistenteRecebimento.Parcelas
-                        If obra <> String.Empty And numVendas > 0 And item.NumParc > 0 And item.NumParcGer > 0 And item.TipoParc <> String.Empty Then
-                            GerVenda.DispararWebhookRecebimentoParcela(DTOAssistenteRecebimento.Empresa, obra, numVendas, item.NumParc, item.NumParcGer, item.TipoParc, EnumeradoresVenda.StatusParcela.Recebida)
+                        If item.Obra <> String.Empty And item.NumVenda > 0 And item.NumParc > 0 And item.NumParcGer > 0 And item.TipoParc <> String.Empty Then
+                            GerVenda.DispararWebhookRecebimentoParcela(DTOAssistenteRecebimento.Empresa, item.Obra, item.NumVenda, item.NumParc, item.NumParcGer, item.TipoParc, EnumeradoresVenda.StatusParcela.Recebida)
                         End If
                     Next
 
