@@ -100,11 +100,11 @@ Partial Public Class GerRecebimento
                 If Integer.TryParse(dados(0), Acao) Then 'status acao
                     Select Case Acao
                         Case 0 'fixo
-                            ' The fixed value is read from the third field (index 2) and returned
+                            ' The fixed value is read from the second field (index 1) and returned
                             ' as stored, with no date parsing. It must be present and non-empty or
                             ' the result is "".
-                            If (dados.Length >= 3) AndAlso Not String.IsNullOrEmpty(dados(2)) Then
-                                dataFormatada = dados(2)
+                            If (dados.Length >= 2) AndAlso Not String.IsNullOrEmpty(dados(1)) Then
+                                dataFormatada = dados(1)
                             End If
 
                         Case 1 'data recebimento
