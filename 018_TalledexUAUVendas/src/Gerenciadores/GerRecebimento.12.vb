@@ -465,7 +465,7 @@ Partial Public Class GerRecebimento
             rsPr.Where.Empresa_prc.Value = empresa
             rsPr.Query.Load("AND")
 
-            Return rsPr.RowCount > 0
+            Return rsPr.RowCount > 0 AndAlso Not IsDBNull(rsPr.DefaultView.Fields("ProxParc").Value)
 
         Catch ex As Exception
             Throw
