@@ -28,7 +28,7 @@ Partial Public Class GerRecebimento
         Try
             ' Rows are filtered by sale, obra and company. The result is True when the load
             ' returns any row.
-            rctsRecebidas.Query.AddResultColumn("MAX(NumParcGer_Rec)", "NewNumParcGer")
+            rctsRecebidas.Query.AddResultColumn("NumParcGer_Rec", "NewNumParcGer")
             rctsRecebidas.Where.NumVend_Rec.Value = numVenda
             rctsRecebidas.Where.Obra_Rec.Value = obra
             rctsRecebidas.Where.Empresa_rec.Value = empresa
@@ -459,7 +459,7 @@ Partial Public Class GerRecebimento
                     'Busca o valor principal de lançamentos financeiros
                     valorPrincLancFinanc = valorPrincDescCusta + parcela.ValorPrincLanc
                     'Calculo qual o valor de principal que deve ser enviado a nova parcela
-                    valorPrincLancFinanc = Math.Round(valorPrincLancFinanc - parcela.ValorPrincipal, 2)
+                    valorPrincLancFinanc = Math.Round(valorPrincLancFinanc - (parcela.ValorPrincipal - parcela.ValorDescontoCusta), 2)
 
                     valorPrincDescCusta = Math.Round(valorPrincDescCusta - valorPrincLancFinanc, 2)
 
