@@ -85,12 +85,12 @@ Partial Public Class GerRecebimento
             rsTaxa = BuscarDadosTaxaBol(empresa, obra, numVenda, numParc, tipoParc, numParcGer)
 
             While Not rsTaxa.DefaultView.EOF
-                soma += Double.Parse(rsTaxa.DefaultView.Fields("ValTaxa_Txb").Value)
+                soma = Math.Round(soma + Double.Parse(rsTaxa.DefaultView.Fields("ValTaxa_Txb").Value), 2)
 
                 If soma > valorTaxa Then
                     ' The row that overshoots is not counted, so soma holds only the fees before
                     ' it, and the cursor stays on that row for the update below.
-                    soma -= Double.Parse(rsTaxa.DefaultView.Fields("ValTaxa_Txb").Value)
+                    soma = Math.Round(soma - Double.Parse(rsTaxa.DefaultView.Fields("ValTaxa_Txb").Value), 2)
                     Exit While
                 ElseIf soma = valorTaxa Then
                     achou = True
