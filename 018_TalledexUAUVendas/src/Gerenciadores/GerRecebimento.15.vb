@@ -360,12 +360,12 @@ Namespace Gerenciadores
                     End If
 
 
-                    PercentCheque = Math.Round(DtoParcela.ValorLiquidoReceber / TotalPago)
+                    PercentCheque = DtoParcela.ValorLiquidoReceber / TotalPago
                     JurosAtrasoAux = DtoParcela.TaxaJurosAtr
 
                     For Each DtoCheque In dtoFormaPagamento.Cheques
                         ' verifica os dias entre o recebimento e o vencimento da parcela
-                        DiasAntecipados = DateDiff(DateInterval.Day, DtoCheque.Predatado, DataReceb)
+                        DiasAntecipados = DateDiff(DateInterval.Day, DataReceb, DtoCheque.Predatado)
 
                         ' se o cheque foi predatado
                         If DiasAntecipados > 0 Then
