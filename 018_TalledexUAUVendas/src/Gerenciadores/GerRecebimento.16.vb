@@ -81,10 +81,10 @@ Partial Public Class GerRecebimento
             oContasReceberInfo.TotParcGrupo_prc = parcela.TotalParcGeral
             oContasReceberInfo.DataCad_Prc = parcela.DataCadastro
             oContasReceberInfo.DtJurosComJuros_Prc = parcela.DataJurosComJuros
-            ' Observacao is trimmed before the test, so it must not be Nothing here. A
+            ' Observacao may be Nothing here, and then nothing is stored. A
             ' whitespace-only note is not stored in this table, although GravarParcelaRecebidas
             ' stores it.
-            If Not String.IsNullOrWhiteSpace(parcela.Observacao.Trim()) Then
+            If Not String.IsNullOrWhiteSpace(parcela.Observacao) Then
                 oContasReceberInfo.Obs_Prc = parcela.Observacao
             End If
             ' Written only when a date other than the default was supplied.
