@@ -88,7 +88,12 @@ Partial Public Class GerRecebimento
 
             For Each parcela In parcelas
 
-                If obraAtual = parcela.Obra Then Continue For
+                ' A parcel with nothing received keeps its value.
+                If parcela.ValorLiquidoReceber <> parcela.ValorLiquidoRecebido And parcela.ValorLiquidoRecebido = 0 Then
+                    Continue For
+                End If
+
+                query.Clear()
 
                 With query
                     .Append(" UPDATE " & repos.QuerySource & " SET ")
