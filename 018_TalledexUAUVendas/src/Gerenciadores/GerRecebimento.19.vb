@@ -145,6 +145,7 @@ Namespace Gerenciadores
                                 obraFisc = oObras.DefaultView.Fields("FiscControleFin_obr").Value
                             End If
                         End If
+                        EntSai = New EntSaiEmpAplicInfo
                         EntSai.Empresa_es = DTOAssistenteRecebimento.Empresa
                         EntSai.Banco_es = CType(DTOAssistenteRecebimento.Banco, Short)
                         EntSai.Conta_es = DTOAssistenteRecebimento.Conta
@@ -206,7 +207,7 @@ Namespace Gerenciadores
                 ' must hold at least one item.
                 Dim obraFisc As String = DTOAssistenteRecebimento.Parcelas(0).Obra
                 Dim objObras As Obras = gerObras.ConsultarObras(DTOAssistenteRecebimento.Empresa, obraFisc)
-                If Not objObras.DefaultView.EOF Then
+                If Not objObras.DefaultView.EOF AndAlso Not IsDBNull(objObras.DefaultView.Fields("FiscControleFin_obr").Value) Then
                     obraFisc = objObras.DefaultView.Fields("FiscControleFin_obr").Value
                 End If
 
