@@ -99,6 +99,8 @@ Partial Public Class GerRecebimento
                     .ValorDescontoImposto = drParcela.Item("ValDescontoImposto_prc")
                     If IsDBNull(drParcela.Item("Anexos_Prc")) Then
                         .Anexos = -1
+                    Else
+                        .Anexos = drParcela.Item("Anexos_Prc")
                     End If
                     .TotalParcGeral = CInt(drParcela.Item("TotParcGrupo_prc"))
                     .DataCadastro = drParcela.Item("DataCad_Prc")
