@@ -330,7 +330,7 @@ Partial Public Class GerComissoes
         Dim valorComissao As Double
         Try
             'Pegando apenas parcelas computadas para comissão
-            listaParcelasDesconsiderar = (From P In parcelamento Where (From C In parcelasDesconsiderar Select C.NumeroOriginalParcelaAssistenteVendaGrupoParcela).Contains(P.NumeroOriginalParcelaAssistenteVendaGrupoParcela)).ToList
+            listaParcelasDesconsiderar = (From P In parcelamento Where Not (From C In parcelasDesconsiderar Select C.NumeroOriginalParcelaAssistenteVendaGrupoParcela).Contains(P.NumeroOriginalParcelaAssistenteVendaGrupoParcela)).ToList
             valor2 = Talledex.UAU.Comp.MetodosGerais.ArredN(listaParcelasDesconsiderar.Sum(Function(p) p.ValorPrincipal), 2)
             ' For example, selected installments totalling 50000 at Valor_cfc 5 give 2500.00.
             valorComissao = CDec(Talledex.UAU.Comp.MetodosGerais.ArredN((valor2 * (formaCalculoComissao.Valor_cfc / 100)), 2))
