@@ -62,7 +62,7 @@ Namespace Gerenciadores
                             ' The fiscal work defaults to the entry's own work. It is replaced
                             ' only when the work record exists.
                             entSaiEmpAplicFinanceiro.ObraFisc_es = entSaiEmpAplicFinanceiro.Obra_es
-                            If Not obra.DefaultView.EOF Then
+                            If Not obra.DefaultView.EOF AndAlso Not IsDBNull(obra.DefaultView.Fields("FiscControleFin_obr").Value) Then
                                 entSaiEmpAplicFinanceiro.ObraFisc_es = CStr(obra.DefaultView.Fields("FiscControleFin_obr").Value)
                             End If
                         End If

@@ -265,7 +265,7 @@ Namespace Gerenciadores
                 obrasConsulta = gerObras.ConsultarObras(dtoRecebimentoSimplificado.Empresa, obraFisc)
 
                 ' When the works is not found, obraFisc keeps the instalment's own works code.
-                If obrasConsulta.DefaultView.EOF = False Then
+                If obrasConsulta.DefaultView.EOF = False AndAlso Not IsDBNull(obrasConsulta.DefaultView.Fields("FiscControleFin_obr").Value) Then
                     obraFisc = obrasConsulta.DefaultView.Fields("FiscControleFin_obr").Value
                 End If
 
@@ -355,7 +355,7 @@ Namespace Gerenciadores
                 obraFisc = DTOAssistenteRecebimento.Parcelas(0).Obra
                 obrasConsulta = gerObras.ConsultarObras(DTOAssistenteRecebimento.Empresa, obraFisc)
 
-                If obrasConsulta.DefaultView.EOF = False Then
+                If obrasConsulta.DefaultView.EOF = False AndAlso Not IsDBNull(obrasConsulta.DefaultView.Fields("FiscControleFin_obr").Value) Then
                     obraFisc = obrasConsulta.DefaultView.Fields("FiscControleFin_obr").Value
                 End If
 
