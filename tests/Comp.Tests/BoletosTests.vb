@@ -1,5 +1,6 @@
 ' The slips of a sale for reprinting (043 BoletoServices/ConsultarBoletosReimpressao, 004's GerBoleto): result columns
-' given as "Boleto].[Column" and a tear-off comparison given no value, on the stand-in.
+' given as "Boleto].[Column" and a tear-off comparison given no value, on the stand-in; the detail record of Itau's automatic
+' debit file (018's GerBoleto).
 <Collection("Banco")>
 Public Class BoletosTests
     Private ReadOnly _banco As BancoFixture
@@ -50,5 +51,15 @@ Public Class BoletosTests
 
         boleto.nuCPFCNPJCompleto = "12345678000195"
         Assert.Equal("12345678 0001 95", String.Join(" ", boleto.nuCPFCNPJ, boleto.filialCPFCNPJ, boleto.ctrlCPFCNPJ))
+    End Sub
+
+    ''' <summary>
+    ''' The detail record (segment A) of Itau's automatic debit file (018 GerBoleto.DetalheDebitoAutomaticoItau): of an account
+    ''' with no check digit it still has 240 positions, and the amount of 150.25 stands in positions 120 to 134 in cents.
+    ''' </summary>
+    <Fact>
+    Public Sub DetalheDoDebitoAutomaticoItauDeContaSemDigitoTem240Posicoes()
+        Dim linha = New Talledex.UAU.Vendas.Gerenciadores.GerBoleto().DetalheDebitoAutomaticoItau("1234", "56789", "", "Cliente", #1/10/2030#, "12345678000195", "0", "1", "900", 150.25, 0)
+        Assert.Equal("240 000000000015025", $"{linha.Length} {linha.Substring(119, 15)}")
     End Sub
 End Class

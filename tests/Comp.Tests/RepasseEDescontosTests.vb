@@ -82,4 +82,24 @@ Public Class RepasseEDescontosTests
         End Using
         Assert.Equal(0L, CLng(_banco.Consultar("SELECT COUNT(*) FROM NotasFiscais WHERE Empresa_nf = 23")))
     End Sub
+
+    ''' <summary>
+    ''' The taxes of a sale contract's service invoice (018 GerAcompContratoVenda.RetornaImpostos) over products 501 and 502 of the
+    ''' same service code, each with an ISS of 5 % on 100 % of its base of 100: one ISS of 5 % on 100 % of the base, the base
+    ''' and the tax of both summed (200 and 10).
+    ''' </summary>
+    <Fact>
+    Public Sub ImpostosDaNotaDoContratoDeVendaSomamOISSSemSomarAliquotaNemPercentualDaBase()
+        Using contrato As New Talledex.UAU.Vendas.GerAcompContratoVenda
+            For Each produto In {501, 502}
+                contrato.AdicionarProduto(11301, "CV2", "CV2", produto, "UN", 1, 1, 0, 0, 0, 2, 50, 100, 9, "7.02", 3550, "Cidade", 2301)
+            Next
+            For Each item In contrato.RetornaItensMedicao(9, 3550, False)
+                item.ListaImpostosDetalhados = New List(Of Talledex.UAU.Vendas.DTOs.DTOInformacoesImpostoContratoVenda) From {
+                    New Talledex.UAU.Vendas.DTOs.DTOInformacoesImpostoContratoVenda("ISS", 100, 100, 5, 5, True, 1, "", "")}
+            Next
+            Dim iss = contrato.RetornaImpostos(9, 3550, False).Single()
+            Assert.Equal("ISS 5% de 100% da base 200 = 10", $"{iss.CodImposto} {iss.Aliquota}% de {iss.PorBaseCalc}% da base {iss.ValorBaseCalc} = {iss.ValorImposto}")
+        End Using
+    End Sub
 End Class

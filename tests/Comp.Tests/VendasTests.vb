@@ -217,6 +217,33 @@ Public Class VendasTests
     End Sub
 
     ''' <summary>
+    ''' The financial entry of a digital intermediary's fee on a receipt (018 GerRecebimento.InserirControleFinanceiroTaxaIntermediarioDigital,
+    ''' as ReceberCobranca writes it): of a site with no fiscal site for financial entries (FiscControleFin_obr NULL) its fiscal
+    ''' site is the instalment's own site.
+    ''' </summary>
+    <Fact>
+    Public Sub TaxaDoIntermediarioDeObraSemObraFiscalFicaComAObraDaParcela()
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, DtIni_obr, DtFim_obr) VALUES (11303, 'TI1', '2026-01-01', '2026-12-31')")
+        _banco.Executar("INSERT INTO CCorrente (Empresa_banco, Numero_banco, Conta_banco, AtInat_banco) VALUES (11303, 341, 'C11303', 0)")
+        _banco.Executar("INSERT INTO CAP (Codigo_cger, AtInat_cger) VALUES ('CAP11303', 0)")
+        _banco.Executar("INSERT INTO CategoriasDeTipoDeMovimentacao (Codigo_cger, AtInat_cger) VALUES ('CAT11303', 0)")
+        Dim recebimento As New Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoSimplificado With {
+            .Empresa = 11303, .Banco = "341", .Conta = "C11303", .UsuarioLogado = "TESTES", .DataCreditoIntermediarioDigital = #3/17/2026#, .ValorTarifaIntermediario = 2.5}
+        recebimento.Parcelas.Add(New Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoParcelaSimplificada With {.Obra = "TI1", .NumeroContrato = 1, .NumParc = 1, .NumParcGer = 1, .TipoParc = "P"})
+        Dim intermediario As New Talledex.UAU.Repositorio.IntermediarioDigitalCobInfo With {.CodCategFinan_idc = "CAT11303", .CapTarifa_idc = "CAP11303"}
+        ' The credit date is formatted and read back day first, as the site's culture (pt-BR).
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            Dim resultado = New Talledex.UAU.Vendas.Gerenciadores.GerRecebimento().InserirControleFinanceiroTaxaIntermediarioDigital(recebimento, intermediario, 77)
+            Assert.True(resultado.Sucesso, resultado.Mensagem)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Assert.Equal("TI1", CStr(_banco.Consultar("SELECT ObraFisc_es FROM EntSaiEmpAplic WHERE Empresa_es = 11303")))
+    End Sub
+
+    ''' <summary>
     ''' The instalment count of a group (GerCustas.RetornarQuantidadeParcelasDoGrupo) adds the open and the received ones,
     ''' also when both counts are equal: 3 open and 3 received give 6.
     ''' </summary>
