@@ -210,7 +210,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Queries
                                  AND SAIDA.NumSai_sai = SISAIDA.NumSai_sisai "
             End If
 
-            Return $"SELECT Ins_sai, CAST((SUM({IIf(seApontSI, "QtdeSaida_sisai", "Qtde_sai")})) * ValPrecoUnit_sai AS NUMERIC(18, 2)) AS TotSaida
+            Return $"SELECT Ins_sai, CAST(SUM({IIf(seApontSI, "QtdeSaida_sisai", "Qtde_sai")}) * ValPrecoUnit_sai AS NUMERIC(18, 2)) AS TotSaida
                       FROM   Saida
                              INNER JOIN ItensRequisicoes
                                   ON  Saida.Empresa_sai = ItensRequisicoes.Empresa_ireq
