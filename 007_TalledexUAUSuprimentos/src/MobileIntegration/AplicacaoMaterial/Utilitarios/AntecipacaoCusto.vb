@@ -372,10 +372,10 @@ Public Class AntecipacaoCusto
                                     Return result
                                 End If
 
+                                lMesDestino.Clear()
                                 ' Zeroing qtdeProcituraAplicar inside the body ends this loop
                                 ' after one pass, so only the first approved SI record of each row
                                 ' is moved out of its month.
-                                lMesDestino.Clear()
                                 Do While Not CpSiSaida1.DefaultView.EOF And Dec(qtdeProcituraAplicar) > 0
                                     achou = False
                                     result = UAUAlmox.VerificaProcessoAdContrato(empresa, obra, numeroProc, insumoProc, tipoAplic, mesDestino, achou, True)
