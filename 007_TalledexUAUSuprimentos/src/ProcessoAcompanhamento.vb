@@ -1363,7 +1363,7 @@ Public Class ProcessoAcompanhamento
                     _acrescDescProc.Valor_acd = _acrescDescProc.Valor_acd - valorNaoAcompanhadoTotal
                 End If
 
-                'Adiciona a diferença de arredondamento ao último desconto da parcela
+                'A diferença de arredondamento entra no valor não acompanhado do último desconto da parcela
                 If _acrescDescProc.UAURecordset.AbsolutePosition = _acrescDescProc.UAURecordset.RecordCount And CDec(valorNaoAcompanhadoDesc) - CDec(totalNaoAcompanhadoArredondado) <> 0 Then
                     If Not acompanhaAMais Then
                         _acrescDescProc.Valor_acd = MetodosGerais.ArredN((_acrescDescProc.Valor_acd - (CDec(valorNaoAcompanhadoDesc) - CDec(totalNaoAcompanhadoArredondado))), 2)
