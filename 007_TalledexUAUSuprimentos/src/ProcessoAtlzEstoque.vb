@@ -543,15 +543,14 @@ Public Class ProcessoAtlzEstoque
           valor_total_proc = _itemProcSI.Qtde_itsi
           If item.AcompanhaRestante Then
             vlr_tot_acomp_OLD = valor_total_proc
-            vlrSaldoPendentePrimeiraSI = valor_total_proc - vlr_tot_acomp_OLD
           Else
             geraConv.Converter(0, item.quantidadeAcompanhada, vlr_tot_acomp_OLD, item.ItensProcesso.UnidProc_Item,
                  dadosInsumoProc.Unid_ins, 0, False, True, "", "")
             If vlr_tot_acomp_OLD = 0 Then
               vlr_tot_acomp_OLD = item.quantidadeAcompanhada
             End If
-            vlrSaldoPendentePrimeiraSI = valor_total_proc - vlr_tot_acomp_OLD
           End If
+          vlrSaldoPendentePrimeiraSI = valor_total_proc - vlr_tot_acomp_OLD
         Else
           valor_total_proc_OLD = item.ItensProcesso.ValUnitProc_Item
           valor_total_proc = item.ItensProcesso.QtdeProc_Item
