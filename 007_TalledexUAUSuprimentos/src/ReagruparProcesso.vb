@@ -708,7 +708,8 @@ Public Class ReagruparProcesso
 
     ''' <summary>
     ''' Copies every original's ItemPedProcesso rows to the new number, skipping inputs already
-    ''' saved for it. Rows are gathered here and saved once at the end.
+    ''' saved for it or copied from an earlier original. Rows are gathered here and saved once at
+    ''' the end.
     ''' </summary>
     Private Function CriarNovoItemPedProcesso(novoProcesso As Integer) As ResultadoExecucao
         Dim resultado As New ResultadoExecucao
@@ -1447,7 +1448,6 @@ Public Class ReagruparProcesso
     ''' </summary>
     Public Function AdicionarNovoPatrimonio(item As Repositorio.Itens_ProcInfo) As ResultadoExecucao
 
-        Dim patrimonioInfo As New Repositorio.PatrimonioInfo
         Dim retornoProcesso As New ResultadoExecucao
         Dim Entrada As New Repositorio.Entrada
         Dim Patrimonio As New Repositorio.Patrimonio
@@ -1482,7 +1482,7 @@ Public Class ReagruparProcesso
 
             While Quantidade > 0
 
-                patrimonioInfo = New Repositorio.PatrimonioInfo
+                Dim patrimonioInfo As New Repositorio.PatrimonioInfo
                 Status = 1
                 ' calcular a quantidade da entrada
                 If Entrada.RowCount > 0 Then
