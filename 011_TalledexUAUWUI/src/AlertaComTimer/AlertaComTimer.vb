@@ -5,7 +5,7 @@ Public Class AlertaComTimer
     ''' <summary>
     ''' A new form instance is created for each call on this object.
     ''' </summary>
-    Private _frmAlerta As New frmAlertaComTimer
+    Private _frmAlerta As frmAlertaComTimer
     Private _MensagemDeAlerta As String
     Private _tipo As TipoDeAlerta
     Private _strUsuario As String
