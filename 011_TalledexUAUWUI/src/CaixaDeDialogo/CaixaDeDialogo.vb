@@ -294,7 +294,6 @@ Namespace CaixaDeDialogo
 		' Append is False, so an existing file is overwritten.
 		Using sw As New StreamWriter(path, False, Qualificador)
 			sw.Write(conteudo)
-			sw.Close()
 		End Using
 
 	End Sub
@@ -394,7 +393,6 @@ Namespace CaixaDeDialogo
             NomeArquivo = selFolder.SelectedPath & "\" & NomeArquivo
             Using sw As New StreamWriter(NomeArquivo, False, Qualificador)
                 sw.Write(conteudo)
-                sw.Close()
             End Using
 
         Catch ex As Exception
