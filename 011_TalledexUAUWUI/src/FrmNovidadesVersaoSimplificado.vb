@@ -71,7 +71,6 @@ Imports Talledex.UAU.WUI.Infra
         WebBrowser.AllowNavigation = True
         WebBrowser.DocumentText = html
         WebBrowser.ObjectForScripting = Me
-        WebBrowser.AllowNavigation = True
 
         ' The count is read after FiltrarNovidades, so it reflects the filter just applied.
         lblQtdeNovidades.Text = String.Format("Total de novidades: {0}", Controler.QtdeNovidades)
@@ -92,7 +91,6 @@ Imports Talledex.UAU.WUI.Infra
             Me.Enabled = False
             Controler.RegistrarNovidadeVersaoUsuario(numeroVersao, numeroTarefa)
             AplicarFiltroDaTela()
-            Me.Enabled = True
         Catch ex As Exception
             Throw
         Finally
