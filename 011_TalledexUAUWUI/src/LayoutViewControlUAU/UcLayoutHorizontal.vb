@@ -309,9 +309,8 @@ Public Class UcLayoutHorizontal
             ' A value of 1 draws image 0 (approved) and 2 draws image 1 (rejected). Any other
             ' value draws nothing, yet Handled stays True, so the default caption is never
             ' painted.
-            Dim myValue As Double = 0
             Dim cellValue As Object = DirectCast(Me.LayoutCard, DevExpress.XtraGrid.Views.Base.ColumnView).GetRowCellValue(e.RowHandle, e.Column.FieldName)
-            If Not IsDBNull(cellValue) Then myValue = System.Convert.ToDouble(cellValue)
+            Dim myValue As Double = If(IsDBNull(cellValue), 0, System.Convert.ToDouble(cellValue))
             Dim locImagem As New Point(e.Bounds.Location.X, e.Bounds.Location.Y)
             If myValue = 1.0 Then
                 e.Graphics.DrawImage(imageCollection1.Images(0), locImagem)
