@@ -20,11 +20,10 @@ Public Class frmNovidadesVersao
         Catch ex As Exception
             html = "Não foi possível montar a lista de novidades"
         End Try
-        ' Navigation stays on while the HTML is loaded, so the content load and later
+        ' Navigation is turned on before the HTML is loaded, so the content load and later
         ' link clicks in the page reach WebBrowser1_Navigating.
         Me.WebBrowser1.AllowNavigation = True
         Me.WebBrowser1.DocumentText = html
-        Me.WebBrowser1.AllowNavigation = True
 
     End Sub
     Private Sub CarregarTreeView()
