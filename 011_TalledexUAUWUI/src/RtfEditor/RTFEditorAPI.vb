@@ -167,7 +167,13 @@ Public Class RTFEditorAPI
             Dim r As New RTFEditorAPI
             Dim rtfDados As String
             r.RTFText = docRtf
-            Dim rtfOriginal As String = r.RTFText
+            ' The last "\par" is cut so the block adds no paragraph break of its own. The
+            ' page break is what separates the content.
+            rtfDados = r.RTFText
+            Dim indexParNoFinal As Integer = rtfDados.LastIndexOf("\par")
+            If indexParNoFinal <> -1 Then
+                rtfDados = rtfDados.Remove(indexParNoFinal, 4)
+            End If
 
             ' An empty or Nothing search text leaves the document unchanged.
             If Not String.IsNullOrEmpty(textoProcurar) Then
@@ -182,21 +188,7 @@ Public Class RTFEditorAPI
                     'Ele acha sim!! Mas como vamos substituir isso por um RichText, deve-se substituir o caracter nessa posição
                     SessionUndo = Arr(I).BeginUpdateDocument()
 
-                    'os 2 abaixos são para remover a quebra de linha ao final do RTF Ja que usamos a quebra de pag
                     SessionUndo.Delete(Arr(I))
-
-                    ' The last "\par" is cut so the block adds no paragraph break of its own. The
-                    ' page break is what separates the content.
-                    Dim indexParNoFinal As Integer = rtfOriginal.LastIndexOf("\par")
-                    rtfDados = rtfOriginal
-
-                    If indexParNoFinal <> -1 Then
-                        rtfDados = rtfOriginal.Remove(indexParNoFinal, 4)
-                        ' r is rewritten with the shortened RTF, and every match gets the same
-                        ' block cut from the original RTF.
-                        r.documento.Delete(r.documento.Range)
-                        r.documento.AppendRtfText(rtfDados)
-                    End If
                     SessionUndo.InsertRtfText(Arr(I).Start, rtfDados)
 
                     If (inserirTextoProcurar) Then
