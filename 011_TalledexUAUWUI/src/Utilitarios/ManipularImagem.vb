@@ -54,7 +54,6 @@ Public Class ManipularImagem
           ' deleted.
           SalvarImagem(bmp, caminhoImagemRedimensionada)
         End Using
-        bitmap.dispose()
         Return caminhoImagemRedimensionada
       Catch ex As Exception
         Throw
