@@ -9,8 +9,6 @@ Imports Talledex.UAU.Comp
 <System.Runtime.InteropServices.ComVisible(True)> Public Class frmNovidadesVersaoPersonalizada
     Dim Controler As ViewNovidadeVersao
 
-    Dim url As String
-
     Dim _usuario As String
     Dim _nomeRecurso As String
     Dim _nomeTela As String
