@@ -358,9 +358,6 @@ Public Class AtualizadorUauWeb
                 Return resultado
             End If
 
-            versaoInstalada = versaoInstalada.Replace(".", "")
-            versaoAtualizador = versaoAtualizador.Replace(".", "")
-
             ' An installed version equal to or newer than the package's is reported as Sucesso
             ' False with the text that GravarLogEventos logs as a warning.
             If CompararVersoes(versaoWebService, versaoWebAtualizador) >= 0 Then
