@@ -67,7 +67,7 @@ Public Class DTORecebimentoSimplificado
         Get
             ' Always returned upper-cased, while the stored value keeps the case it was given. It
             ' reads as Nothing until it is set.
-            Return If(_UsuarioLogado Is Nothing, Nothing, _UsuarioLogado.ToUpper())
+            Return _UsuarioLogado?.ToUpper()
         End Get
         Set(value As String)
             _UsuarioLogado = value
