@@ -402,15 +402,16 @@ Public Class GerAcompContratoVenda
             ' A product measured more than once is invoiced with the quantities and values of all
             ' its stored items.
             Dim itensDoProduto = Function(p As DTOProdutoContratoVenda) listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso i.Produto = p.Produto AndAlso i.CodServicoFiscal = p.CodServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = p.Municipio))
+            ' Unlike the tax calculation, this average is not rounded.
+            Dim quantidadeMedia As Double = itens.Average(Function(i) itensDoProduto(i).Sum(Function(x) x.Quantidade))
             For n = 0 To itens.Count - 1
                 infoItensNF = New ItensNotaFiscalInfoExt
                 valISSServicos = 0
                 Dim valorProduto As Double = itensDoProduto(itens(n)).Sum(Function(i) i.ValorTotal)
-                ' Unlike the tax calculation, this average is not rounded.
                 oGerNotaFiscal.PreencherInfoItensServico(infoItensNF, idNotaFiscalEntrada,
                     itens(n).Empresa, itens(0).Empresa, CStr(itens(n).Produto),
                     "", itens(n).Unidade, 1, valorProduto,
-                    itens.Average(Function(i) itensDoProduto(i).Sum(Function(x) x.Quantidade)), valISSServicos, itens(n).Cliente)
+                    quantidadeMedia, valISSServicos, itens(n).Cliente)
                 oGerNotaFiscal.CalcularValoresItemServico(infoItensNF, valorProduto, valISSServicos)
                 notaFiscal.AddItensServico(infoItensNF)
             Next
