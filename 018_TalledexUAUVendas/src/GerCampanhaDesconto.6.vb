@@ -224,7 +224,7 @@ SELECT *
             End If
 
             Dim _strCondTipoParcelas As String = ""
-            ' When the flag is set, only the campaign's own instalment types are counted.
+            ' With the flag set, only the campaign's instalment types are counted, if it lists any.
             If dadosCampanha.InadimplenciaSoEmParcDaCampanha_cd = 1 Then
                 Dim _tiposDeParcelasIN As String = BuscarTiposDeParcelasDaCampanhaIN(dadosCampanha.Num_cd)
                 If _tiposDeParcelasIN <> String.Empty Then
