@@ -14,6 +14,7 @@ Imports UAU.VendasProxy.CalculoParcela
 Partial Public Class GerVendaCarteira
     Implements IRenegVendaCarteiraProxy
 
+    ' Serializes CalculaParcelas, because the calculation runs on shared ConfiguracaoParcelas state.
     Private Shared ReadOnly travaCalculo As New Object
 
     Public Function CalculaParcelas(vendas As List(Of ContasReceberInfo), dataCalculo As Date, ByRef Log As String) As List(Of clsParcelaCalculada)
