@@ -178,7 +178,8 @@ Partial Public Class GerBoleto
 
             'Verifica se o desconto é maior q o valor total do Boleto - 1 centavo
             If Math.Round(somaDesconto, 2) > Math.Round(somaParcelas - valorBoleto, 2) Then
-                Return "O desconto não pode ser maior que R$ " & Format(Math.Round(somaParcelas - valorBoleto, 2) - 0.01, "Standard") & ". O desconto máximo desse boleto deve ser [R$ " & Format(Math.Round(somaParcelas - valorBoleto, 2) - 0.01, "Standard") & "]"
+                Dim descontoMaximo As String = Format(Math.Round(somaParcelas - valorBoleto, 2) - 0.01, "Standard")
+                Return "O desconto não pode ser maior que R$ " & descontoMaximo & ". O desconto máximo desse boleto deve ser [R$ " & descontoMaximo & "]"
             End If
 
             Return String.Empty 'função executada com sucesso
