@@ -286,7 +286,7 @@ Partial Public Class GerBoleto
                                         ' CStr converts id_unico to text before escaping, whatever
                                         ' its declared type.
                                         Dim id_unico = EscaparAspasSql(CStr(boletoItem.id_unico))
-                                        Dim nossonumero = EscaparAspasSql(CStr(boletoItem.id_hash))
+                                        Dim nossonumero = EscaparAspasSql(boletoItem.id_hash)
 
                                         Sql.Clear()
 
