@@ -370,7 +370,6 @@ Namespace Gerenciadores
         ''' </summary>
         Public Function CalcularValorComissaoFormaPercentualContratoAPartirParcelasVenda(venda As DTOAssistenteVenda, codModeloComissao As Integer, codVendedor As Integer, PercentualComissao As Double, valorContrato As Double) As Double
 
-            Dim parcelasAConsiderar As New List(Of DTOAssistenteVendaParcela)
             Try
 
                 Dim numFormaCalculo As Integer
@@ -390,10 +389,8 @@ Namespace Gerenciadores
 
                 ' An instalment is left out only when both its IdCodigo_par equals Num_cpd and its
                 ' TipoParcela equals TipoPar_cpd. Matching on only one of the two keeps it.
-                parcelasAConsiderar = venda.Parcelas.Where(Function(p) Not parcelasADesconsiderar.Exists(Function(pdc) p.IdCodigo_par = pdc.Num_cpd AndAlso p.TipoParcela = pdc.TipoPar_cpd)).ToList()
-
-                ' Holds the sum of ValorPrincipal over the instalments left out in the step above,
-                ' rounded to 2 places. An empty list gives 0.
+                ' Holds the sum of ValorPrincipal over the instalments left out, rounded to 2
+                ' places. An empty list gives 0.
                 Dim valorParcelasADesconsiderar As Double = Comp.MetodosGerais.ArredN(venda.Parcelas.Where(Function(p) parcelasADesconsiderar.Exists(Function(pdc) p.IdCodigo_par = pdc.Num_cpd AndAlso p.TipoParcela = pdc.TipoPar_cpd)).Sum(Function(p) p.ValorPrincipal), 2)
 
                 ' Each step is rounded to 2 places. For example, valorContrato 10000 and a sum of
