@@ -247,8 +247,8 @@ Namespace Gerenciadores
 
                     ' The transaction starts only after all SQL is built. The sale history, the
                     ' batch, CorrigeLogParcelas and AtualizarVendaReconhecimentoFinanceiro all run
-                    ' before CommitTransaction. An exception anywhere in them leaves the commit
-                    ' unreached and goes to the caller.
+                    ' before CommitTransaction. An exception anywhere in them rolls the transaction
+                    ' back and goes to the caller.
                     Dim tManager As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
                     Dim gerAnexos As New Comp.GerAnexo()
                     tManager.BeginTransaction()
