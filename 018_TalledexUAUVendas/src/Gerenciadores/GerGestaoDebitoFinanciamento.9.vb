@@ -187,16 +187,11 @@ Namespace Gerenciadores
                 repo.Query.Load()
 
                 Dim valorTotalItemVendaAtual As Double = 0
-                Dim contadorEnumPersonalizacao As Integer = 0
-                ' This holds the number of destination units, not a money value. It is not used
-                ' to decide which item takes the remainder.
-                Dim valorTotalItemVendaOriginal As Integer = paramsVendaDto.PersonalizacoesDestino.Count
                 Dim ultimoItemVenda As DTOAssistenteVendaItemVenda = Nothing
 
                 'Para cada unidade
                 For Each rep As UnidadePerInfo In paramsVendaDto.PersonalizacoesDestino
 
-                    contadorEnumPersonalizacao += 1
                     'Preenche os itens da venda referente a mesma unidade
                     itemVenda = New DTOAssistenteVendaItemVenda
                     itemVenda.CodEmpresaOriginal = rep.Empresa_unid
@@ -229,7 +224,7 @@ Namespace Gerenciadores
                     repItensVenda.LoadFromSqlRepository(sqlBuilder.ToString)
 
                     ' A destination unit whose identifier has no item in the original sale gets no
-                    ' item here, but it still advances the counter.
+                    ' item here.
                     If Not repItensVenda.DefaultView.EOF Then
                         ' Price is the original item's share times the recognized value, rounded
                         ' to 2 decimals. For example, a share of 0.25 and Valor 1000 give 250.00.
@@ -258,7 +253,7 @@ Namespace Gerenciadores
                     End If
                 Next
 
-                'Ajuste a última parcela de acordo com o valor original da venda
+                'Ajuste o último item de acordo com o valor original da venda
                 If ultimoItemVenda IsNot Nothing AndAlso valorTotalItemVendaAtual <> paramsVendaDto.Valor Then
                     ultimoItemVenda.Preco += (paramsVendaDto.Valor - valorTotalItemVendaAtual)
                 End If
