@@ -650,9 +650,7 @@ Public Class GerIntegraCartaoNTK
             Else
                 Select Case (r.StatusCode)
                     ' 402 and 403 point the caller to the card operator.
-                    Case HttpStatusCode.PaymentRequired
-                        mensagemErro = "A solicitação não pode ser concluída, verificar com a operadora de cartão." & ControlChars.NewLine & ControlChars.NewLine & "Mensagem do serviço: " & result
-                    Case HttpStatusCode.Forbidden
+                    Case HttpStatusCode.PaymentRequired, HttpStatusCode.Forbidden
                         mensagemErro = "A solicitação não pode ser concluída, verificar com a operadora de cartão." & ControlChars.NewLine & ControlChars.NewLine & "Mensagem do serviço: " & result
                     Case HttpStatusCode.Unauthorized
                         mensagemErro = "Acesso negado à chave de acesso de integração NTK: " & key & "." & ControlChars.NewLine & ControlChars.NewLine &
