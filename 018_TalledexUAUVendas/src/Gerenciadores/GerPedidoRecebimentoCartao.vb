@@ -502,6 +502,8 @@ Public Class GerPedidoRecebimentoCartao
                 recebimento = New DTOs.Recebimento.DTORecebimentoSimplificado()
                 'Valor total em aberto
                 ValorEmAberto = ConsultarValorEmAbertoDoPedido(pedido.Id, empresa, obra)
+                ' PreencherParcelasDoPedido leaves the open rows at EOF, so each later date loads
+                ' them again.
                 If i > 0 Then
                     pedidosrecebimento = BuscarParcelasEmAbertoPedidoRecebimento(pedido.Id, empresa, obra)
                 End If
@@ -517,9 +519,7 @@ Public Class GerPedidoRecebimentoCartao
                 For Each item As DTOs.Recebimento.DTOCartao In parcelasRecebimento.Cartao
                     If datas(i).Data = item.DataRecebimento Then
                         item.NumControle = h
-                        ' Modalidade is read from the current row of the open rows. They are
-                        ' loaded again for each later date, because PreencherParcelasDoPedido
-                        ' leaves them at EOF.
+                        ' Modalidade is read from the current row of the open rows.
                         item.Modalidade = pedidosrecebimento.Modalidade_pr
                         h += 1
                         dataPedido.Cartao.Add(item)
