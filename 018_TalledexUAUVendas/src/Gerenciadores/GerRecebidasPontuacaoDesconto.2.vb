@@ -225,9 +225,8 @@ Partial Public Class GerRecebidasPontuacaoDesconto
 
             ' A lookup that found no campaign is stored with number 0 too; only entries with a
             ' number are read back, since dynamic entries also hold 0.
-            If ListaDeNumeroCampanhaEmpresaObra.Where(Function(itn) itn.Empresa = empresa And itn.Obra = obra And itn.DataRecebimento = dataDeRecebimento And itn.NumeroCampanha > 0).Count > 0 Then
-                numeroCampanhaPorEmpresaObra = ListaDeNumeroCampanhaEmpresaObra.Where(Function(itn) itn.Empresa = empresa And itn.Obra = obra And itn.DataRecebimento = dataDeRecebimento And itn.NumeroCampanha > 0).First
-
+            numeroCampanhaPorEmpresaObra = ListaDeNumeroCampanhaEmpresaObra.FirstOrDefault(Function(itn) itn.Empresa = empresa And itn.Obra = obra And itn.DataRecebimento = dataDeRecebimento And itn.NumeroCampanha > 0)
+            If numeroCampanhaPorEmpresaObra IsNot Nothing Then
                 numeroDaCampanha = numeroCampanhaPorEmpresaObra.NumeroCampanha
             Else
                 ' A campaign active for the project on the receipt date comes first; the
