@@ -27,9 +27,9 @@ Partial Public Class GerRecebidasPontuacaoDesconto
 
             Dim campanhaDesconto As New Repositorio.CampanhaDesconto
             campanhaDesconto.LoadByPrimaryKey(numeroDaCampanhaVigente)
-            pontuaAtrasadas = CBool(campanhaDesconto.PontuaAtrasadas_cd)
+            pontuaAtrasadas = campanhaDesconto.PontuaAtrasadas_cd
 
-            If pontuaAtrasadas And campanhaDesconto.PontuaAtrasadas_cd Then
+            If pontuaAtrasadas Then
                 listaDeParcelasPontuacaoDesconto = Me.RetornarParcelasRecebidasPontuacaoDescontoEmAberto(
                     dtoDaParcela.Empresa,
                     dtoDaParcela.Obra,
