@@ -364,7 +364,7 @@ Namespace Gerenciadores
                     JurosAtrasoAux = DtoParcela.TaxaJurosAtr
 
                     For Each DtoCheque In dtoFormaPagamento.Cheques
-                        ' verifica os dias entre o recebimento e o vencimento da parcela
+                        ' verifica os dias entre o recebimento e o predatado do cheque
                         DiasAntecipados = DateDiff(DateInterval.Day, DataReceb, DtoCheque.Predatado)
 
                         ' se o cheque foi predatado
