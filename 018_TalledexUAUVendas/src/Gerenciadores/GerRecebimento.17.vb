@@ -80,7 +80,6 @@ Partial Public Class GerRecebimento
         Dim parcela As DTORecebimentoParcela
         Dim query As StringBuilder = New StringBuilder
         Dim repos As PropostaParcela = New PropostaParcela
-        Dim obraAtual As String = ""
 
         Try
 
@@ -106,8 +105,6 @@ Partial Public Class GerRecebimento
                     .Append("Tipo_pPar" & " = '" & Replace(parcela.TipoParc, "'", "''") & "' AND ")
                     .Append("NumParcGer_ppar" & " = " & parcela.NumParcGer & "")
                 End With
-
-                obraAtual = parcela.Obra
 
                 repos.ExecuteSql(query.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
             Next
