@@ -93,7 +93,7 @@ Namespace Gerenciadores
         Public Sub GerarControleFinanceiro(DTOAssistenteRecebimento As DTOAssistenteRecebimento, lngNumControle As Long, valor As Double,
                                                ByRef dataConciliacao As DateTime, codCliente As Integer)
             Dim gerRes As New GerReserva
-            Dim EntSai As New EntSaiEmpAplicInfo
+            Dim EntSai As EntSaiEmpAplicInfo
             Dim strSql As New StringBuilder
             Dim objObraReserva As New ObraReserva
             Dim gerBanco As New GerBanco
