@@ -60,7 +60,7 @@ Namespace Gerenciadores
                             entSaiEmpAplicFinanceiro.Obra_es = CStr(entSaiEmpAplic.DefaultView.Fields("Obra_es").Value)
                             obra = GerObra.ConsultarObras(entSaiEmpAplicFinanceiro.Empresa_es, entSaiEmpAplicFinanceiro.Obra_es)
                             ' The fiscal work defaults to the entry's own work. It is replaced
-                            ' only when the work record exists.
+                            ' only when the work record exists and FiscControleFin_obr is not null.
                             entSaiEmpAplicFinanceiro.ObraFisc_es = entSaiEmpAplicFinanceiro.Obra_es
                             If Not obra.DefaultView.EOF AndAlso Not IsDBNull(obra.DefaultView.Fields("FiscControleFin_obr").Value) Then
                                 entSaiEmpAplicFinanceiro.ObraFisc_es = CStr(obra.DefaultView.Fields("FiscControleFin_obr").Value)
