@@ -264,7 +264,8 @@ Namespace Gerenciadores
                 obraFisc = dtoRecebimentoSimplificado.Parcelas(0).Obra
                 obrasConsulta = gerObras.ConsultarObras(dtoRecebimentoSimplificado.Empresa, obraFisc)
 
-                ' When the works is not found, obraFisc keeps the instalment's own works code.
+                ' When the works is not found or its FiscControleFin_obr is null, obraFisc keeps
+                ' the instalment's own works code.
                 If obrasConsulta.DefaultView.EOF = False AndAlso Not IsDBNull(obrasConsulta.DefaultView.Fields("FiscControleFin_obr").Value) Then
                     obraFisc = obrasConsulta.DefaultView.Fields("FiscControleFin_obr").Value
                 End If
