@@ -112,12 +112,11 @@ Partial Public Class GerVenda
 #Region "Consulta Parcela Prepadado"
     Public Function ConsultaListaParcelaPorChave(ByVal listaParcelas As List(Of Repositorio.VendaCarteiraReceberRecebida)) As List(Of Repositorio.ContasReceber)
         Dim Sql As New StringBuilder
-        Dim entity As Repositorio.ContasReceber
         Dim listaReceber As New List(Of Repositorio.ContasReceber)
 
         ' An empty list gives an empty result, and Nothing throws NullReferenceException.
         For Each item As Repositorio.VendaCarteiraReceberRecebida In listaParcelas
-            entity = New Repositorio.ContasReceber
+            Dim entity As New Repositorio.ContasReceber
             entity.LoadByPrimaryKey(item.Empresa_vcr, item.NumParcGer_vcr, item.NumParc_vcr, item.NumVend_vcr, item.Obra_vcr, item.Tipo_vcr)
             listaReceber.Add(entity)
         Next
