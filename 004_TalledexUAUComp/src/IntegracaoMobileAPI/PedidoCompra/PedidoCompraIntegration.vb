@@ -1517,12 +1517,11 @@ Namespace IntegracaoMobileAPI.PedidoCompra
                 'Limpo os vinculos de SI-PL caso haja para reatribuir à seguir
                 LimparVinculosItemPedidoCompra(empresa, obra, pedido, itemPedido)
 
-                Dim fatorConversao As Double
                 Dim qtdeTotalPedido As Double = 0
 
                 ' Segundo a regra, tem que validar se tem saldo no PL, antes mesmo da gravacao
                 For Each item In insumos
-                    fatorConversao = 1
+                    Dim fatorConversao As Double = 1
                     ' Planned balance is checked only for Tipo 1 entries, using the quantity times
                     ' the conversion factor for the linked input. For example, 10 units with a
                     ' factor of 1000 are checked as 10000.
