@@ -203,9 +203,7 @@ Namespace ManutencaoBD
                         If relacionamento Is Nothing Then relacionamento = New Relacionamento
                         relacionamento.nomeRelacionamento = item
                         relacionamento.tabela = nomeTabela
-                        For Each colunaPk In GetColunasPrimaryKey(nomeTabela, item)
-                            relacionamento.campos.Add(colunaPk)
-                        Next
+                        relacionamento.campos.AddRange(GetColunasPrimaryKey(nomeTabela, item))
                     End If
                     If recriarRelacionamento Then
                         If relacionamento IsNot Nothing Then
