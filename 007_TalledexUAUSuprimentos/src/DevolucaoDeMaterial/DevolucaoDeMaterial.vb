@@ -2000,9 +2000,9 @@ Namespace DevolucaoDeMaterial
                     Return False
                 End If
 
-                For Each numeroProcesso As Integer In (From x In listaItensDevolucao Select numProc = x.NumeroProcesso).Distinct.ToList
-                    Dim itemProcesso As ItemDevolucao = listaItensDevolucao.First(Function(i) i.NumeroProcesso = numeroProcesso)
-                    Dim creditos As List(Of AcrescDesc_ProcInfo) = gerProcPagamento.ConsultarAcrescDescProc(itemProcesso.Empresa, itemProcesso.Obra, numeroProcesso, 0, 1, -1).GetToList(Of AcrescDesc_ProcInfo)()
+                ' One pass: the first item of each process, in list order.
+                For Each itemProcesso As ItemDevolucao In (From x In listaItensDevolucao Group x By numProc = x.NumeroProcesso Into g = Group Select g.First)
+                    Dim creditos As List(Of AcrescDesc_ProcInfo) = gerProcPagamento.ConsultarAcrescDescProc(itemProcesso.Empresa, itemProcesso.Obra, itemProcesso.NumeroProcesso, 0, 1, -1).GetToList(Of AcrescDesc_ProcInfo)()
                     Me._IDsCreditoDevolucaoUtilizados.AddRange((From x In creditos.FindAll(Function(x) Not x.IsColumnNull("NumEdm_acd")) Select x.NumEdm_acd).ToList)
                 Next
 
