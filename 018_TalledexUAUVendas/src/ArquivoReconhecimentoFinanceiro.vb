@@ -131,7 +131,9 @@ Public Class ArquivoReconhecimentoFinanceiro
                 ' zeros removed: "0001234" becomes "001234", then 1234, then "1234". Matches are
                 ' sorted by company, then account, then newest registration date, and only the
                 ' first one replaces NU_CONTA_CORRENTE.
-                For Each itenConta In (LEmpresasConta.Where(Function(c) c.LContas.Contains(item.NU_CONTA_CORRENTE) OrElse (IsNumeric(item.NU_CONTA_CORRENTE) AndAlso Long.TryParse(item.NU_CONTA_CORRENTE.Substring(1), Nothing) AndAlso c.LContasAntigas.Contains(CStr(Convert.ToInt64(item.NU_CONTA_CORRENTE.Substring(1)))))).OrderBy(Function(c) c.Empresa).ThenBy(Function(c) c.Conta).ThenByDescending(Function(c) c.DataCadastro).ToList())
+                Dim contaAntiga As Long
+                Dim temContaAntiga As Boolean = IsNumeric(item.NU_CONTA_CORRENTE) AndAlso Long.TryParse(item.NU_CONTA_CORRENTE.Substring(1), contaAntiga)
+                For Each itenConta In (LEmpresasConta.Where(Function(c) c.LContas.Contains(item.NU_CONTA_CORRENTE) OrElse (temContaAntiga AndAlso c.LContasAntigas.Contains(CStr(contaAntiga)))).OrderBy(Function(c) c.Empresa).ThenBy(Function(c) c.Conta).ThenByDescending(Function(c) c.DataCadastro).ToList())
                     item.NU_CONTA_CORRENTE = itenConta.Conta
                     Exit For
                 Next
