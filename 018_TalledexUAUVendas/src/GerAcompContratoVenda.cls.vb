@@ -404,10 +404,12 @@ Public Class GerAcompContratoVenda
             Dim itensDoProduto = Function(p As DTOProdutoContratoVenda) listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso i.Produto = p.Produto AndAlso i.CodServicoFiscal = p.CodServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = p.Municipio))
             ' Unlike the tax calculation, this average is not rounded.
             Dim quantidadeMedia As Double = itens.Average(Function(i) itensDoProduto(i).Sum(Function(x) x.Quantidade))
+            Dim valorTotalNota As Double = 0
             For n = 0 To itens.Count - 1
                 infoItensNF = New ItensNotaFiscalInfoExt
                 valISSServicos = 0
                 Dim valorProduto As Double = itensDoProduto(itens(n)).Sum(Function(i) i.ValorTotal)
+                valorTotalNota += valorProduto
                 oGerNotaFiscal.PreencherInfoItensServico(infoItensNF, idNotaFiscalEntrada,
                     itens(n).Empresa, itens(0).Empresa, CStr(itens(n).Produto),
                     "", itens(n).Unidade, 1, valorProduto,
@@ -418,7 +420,7 @@ Public Class GerAcompContratoVenda
 
             ' The note value is the sum of the item totals, rounded to 2 places. Passing Nothing
             ' for the sale gives 0.
-            RetornaDTONotaFiscal(notaFiscal, itens(0).Empresa, itens(0).ObraVenda, Nothing, usuario, Math.Round(itens.Sum(Function(i) itensDoProduto(i).Sum(Function(x) x.ValorTotal)), 2), itens(0).Cliente, idServicoFiscal, Date.Today, String.Empty)
+            RetornaDTONotaFiscal(notaFiscal, itens(0).Empresa, itens(0).ObraVenda, Nothing, usuario, Math.Round(valorTotalNota, 2), itens(0).Cliente, idServicoFiscal, Date.Today, String.Empty)
             nf = oGerNotaFiscal.GravarDados(notaFiscal, True, usuario, TiposModelosNotasFiscais.Municipal)
             If Not nf.Sucesso Then
                 logRetorno = String.Format("Nota fiscal da venda nº {0}, empresa {1}, obra '{2}', não foi gerada devido as inconsistências abaixo: {3} {4}", venda, itens(0).Empresa, itens(0).ObraVenda, vbNewLine, nf.Mensagem)
