@@ -169,8 +169,6 @@ Partial Public Class GerGestaoDebitoFinanciamento
         Dim _valida As New Talledex.UAU.Vendas.Validacoes.ValidacoesDaVenda
         Dim sqlConsolidar As New StringBuilder
         Dim houveAlteracaoStatus As Boolean = False
-        Dim tMgr As TransactionMgr = Nothing
-        Dim transacaoAberta As Boolean = False
 
         Try
 
@@ -255,7 +253,7 @@ Partial Public Class GerGestaoDebitoFinanciamento
             ' missing sale rows.
             sqlConsolidar.Append(datParc.RetornaInsert(paramsDto.EmpresaVendaDestino, paramsDto.ObraVendaDestino, paramsDto.NumeroVendaDestino, novaVenda.ClientePrincipal(), paramsDto.Usuario).ToString)
 
-            tMgr = TransactionMgr.ThreadTransactionMgr
+            Dim tMgr As TransactionMgr = TransactionMgr.ThreadTransactionMgr
             Dim gerVenda As New Talledex.UAU.Comp.GerVenda
             Dim gerVendaPrincipal As New Talledex.UAU.Comp.GerVenda
             Dim manutencaoAnexo As New GerAnexo
@@ -266,7 +264,7 @@ Partial Public Class GerGestaoDebitoFinanciamento
             ' The history entry, the renegotiation link, the SQL batch, the log correction and the
             ' control update all run in this transaction, committed together below.
             tMgr.BeginTransaction()
-            transacaoAberta = True
+            Try
 
             gerVenda.GerenciarGravacaoHistVenda(novaVenda.Empresa, novaVenda.Obra, novaVenda.Numero, paramsDto.Usuario, Date.Now(), Date.Now(), EnTipoManutencao.AtoRegistro, -1, 0, 0, 0, False, Date.MinValue, Date.MinValue)
 
@@ -287,7 +285,10 @@ Partial Public Class GerGestaoDebitoFinanciamento
 
             AtualizarVendaReconhecimentoFinanceiro(paramsDto)
             tMgr.CommitTransaction()
-            transacaoAberta = False
+            Catch
+                tMgr.RollbackTransaction()
+                Throw
+            End Try
 
             ' The webhook fires only after the commit, and only when the sale status was
             ' rewritten.
@@ -320,9 +321,6 @@ Partial Public Class GerGestaoDebitoFinanciamento
 
 
         Catch ex As Exception
-            If transacaoAberta Then
-                tMgr.RollbackTransaction()
-            End If
             Throw
         End Try
 
