@@ -15,7 +15,6 @@ Partial Public Class GerRecebidasPontuacaoDesconto
             Dim listaDeTiposDeParcelas As New List(Of String)
             Dim listaDeParcelasPontuacaoDesconto As New List(Of DTOs.Desconto.DTODescontoParcela)
             Dim listaDeParcelasARetornar As New List(Of DTOs.Desconto.DTODescontoParcela)
-            Dim pontuaAtrasadas As Boolean
 
             ' First throws on an empty list. Company, work, sale and receipt date are all taken
             ' from the first entry, so every entry is expected to belong to the same sale.
@@ -27,9 +26,8 @@ Partial Public Class GerRecebidasPontuacaoDesconto
 
             Dim campanhaDesconto As New Repositorio.CampanhaDesconto
             campanhaDesconto.LoadByPrimaryKey(numeroDaCampanhaVigente)
-            pontuaAtrasadas = campanhaDesconto.PontuaAtrasadas_cd
 
-            If pontuaAtrasadas Then
+            If campanhaDesconto.PontuaAtrasadas_cd Then
                 listaDeParcelasPontuacaoDesconto = Me.RetornarParcelasRecebidasPontuacaoDescontoEmAberto(
                     dtoDaParcela.Empresa,
                     dtoDaParcela.Obra,
