@@ -77,30 +77,10 @@ Public Class VendasTests
     ''' </summary>
     <Fact>
     Public Sub ParcelaPagaNaCarenciaSemAcrescimoEDepoisComJurosDeAtrasoPorMes()
-        Dim colunas As New Dictionary(Of String, Object) From {
-            {"Empresa_Ven", 28500}, {"Obra_Ven", "CP1"}, {"Num_ven", 1}, {"Tipo_Prc", "P"}, {"IdxReaj_Prc", "R$"}, {"NumParc_prc", 1}, {"NumParcGer_prc", 1},
-            {"Cod_tv", "M"}, {"freq_tv", 1}, {"TipoInt_tv", "M"}, {"Interv_tv", 1}, {"dia_tv", 0}, {"TipoCont_tv", ""}, {"inicio_tv", 0}, {"util_tv", 0},
-            {"AntProrr_tv", 0}, {"Tipo_idx", "0"}, {"ValidaFeriado_Obr", 0}, {"Valor_prc", 1000.0}, {"ValDescontoCusta_Prc", 0.0}, {"TotParc_Prc", 1},
-            {"AntecipaJurosLinear_ven", False}, {"ValorTaxaBol_Prc", 0.0}, {"ValDescontoImposto_Prc", 0.0}, {"Multa_Ven", 0.02}, {"MultaFracionada_Ven", False},
-            {"Juros_Ven", 0.001}, {"JurosParc_Prc", 0.0}, {"PorcSegJuros_prc", 0.0}, {"AmortParc_Prc", 0}, {"CarenciaAtraso_prc", 0}, {"CarenciaAtraso_Ven", 3},
-            {"RetroagirIdx_Ven", 0}, {"GrupoIdx_Prc", 0}, {"Data_Prc", #6/3/2024#}, {"DtIdxParc_Prc", #6/3/2024#}, {"DtJurParc_Prc", #6/3/2024#},
-            {"DataSegJuros_prc", DBNull.Value}, {"DtParc_Prc", #6/3/2024#}, {"DataBaseResiduo_Ven", #6/3/2024#}, {"BegEndParc_Prc", 0}, {"JurContrato_Ven", False},
-            {"GerarResiduo_Ven", False}, {"ReajusteAnual_Ven", False}, {"ValorResiduo_Prc", 0.0}, {"DtJurosComJuros_prc", 0}, {"CobrarJurosRecPosChave_Ven", 0},
-            {"AntecipaCorrecao_Ven", 0}, {"AnteciparCorrecaoProxPer_ven", False}, {"CarenciaAtrasoCorrecao_prc", 0}, {"CarenciaAtrasoCorrecao_Ven", 0},
-            {"CorrecaoProRata_Ven", 0}, {"CorrecaoAtr_Ven", 0}, {"CobrarMulta_prc", 1}, {"CobrarCorrecao_prc", 1}, {"CobrarJurosAtr_prc", 1},
-            {"AniversarioContr_Ven", 0}, {"PeriodoMesReajuste_ven", 12}, {"ZerarCorrecaoNegativa_ven", False}, {"CorrecaoCrescente_ven", False},
-            {"CorrecaoAtrasoPerson_ven", False}, {"JurosAnual_ven", 0}, {"PeriodoMesJuros_ven", 0}, {"CobrarJurosProRata_prc", False},
-            {"CobrarJurosProRataPrimeiroMes_prc", False}, {"JuroAtrasoMensal_ven", False}}
         Dim calcular = Function(pagamento As Date, mensal As Boolean)
-                           Dim tabela As New DataTable
-                           For Each coluna In colunas
-                               tabela.Columns.Add(coluna.Key)
-                           Next
-                           Dim linha = tabela.Rows.Add(colunas.Values.ToArray())
-                           If mensal Then
-                               linha("JuroAtrasoMensal_ven") = True
-                               linha("Juros_Ven") = 0.01
-                           End If
+                           Dim linha = LinhaDeParcela(New Dictionary(Of String, Object) From {
+                               {"Empresa_Ven", 28500}, {"Obra_Ven", "CP1"}, {"Multa_Ven", 0.02}, {"Juros_Ven", If(mensal, 0.01, 0.001)},
+                               {"CarenciaAtraso_Ven", 3}, {"JuroAtrasoMensal_ven", mensal}})
                            Using ambiente As New Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas()
                                Dim calculo = ambiente.RetornaCalculoDaParcela(linha, pagamento, pagamento, False, False, False)
                                Return $"{calculo.dblValorParcela} = multa {calculo.dblValMulta} + juros {calculo.dblValJuroAtraso}"
