@@ -444,14 +444,16 @@ Partial Public Class GerRecebimento
 
                     If Not String.IsNullOrWhiteSpace(DTOAssistenteRecebimento.Conta) Then
                         DTOAssistenteRecebimento.Conta = gerBoleto.RemoverCRLFMensagem(DTOAssistenteRecebimento.Conta, False)
-                        Using gerBanco As New GerBanco
-                            ' The account is looked up under this company and bank code. A result
-                            ' of Nothing, not an empty row set, means it does not exist.
-                            Dim contaEmpresa As Tabelas.CCorrenteInfo = gerBanco.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, CShort(DTOAssistenteRecebimento.Banco), DTOAssistenteRecebimento.Conta)
-                            If IsNothing(contaEmpresa) Then
-                                resultadoExecucao.AddMensagem("A conta corrente informada para depósito não existe.")
-                            End If
-                        End Using
+                        If Not String.IsNullOrWhiteSpace(DTOAssistenteRecebimento.Banco) Then
+                            Using gerBanco As New GerBanco
+                                ' The account is looked up under this company and bank code. A result
+                                ' of Nothing, not an empty row set, means it does not exist.
+                                Dim contaEmpresa As Tabelas.CCorrenteInfo = gerBanco.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, CShort(DTOAssistenteRecebimento.Banco), DTOAssistenteRecebimento.Conta)
+                                If IsNothing(contaEmpresa) Then
+                                    resultadoExecucao.AddMensagem("A conta corrente informada para depósito não existe.")
+                                End If
+                            End Using
+                        End If
                     End If
 
                 End Using
