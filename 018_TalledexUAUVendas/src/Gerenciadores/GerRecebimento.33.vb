@@ -83,6 +83,8 @@ Partial Public Class GerRecebimento
 
                     If resultadoExec.Sucesso Then
                         transactionMgr.CommitTransaction()
+                    Else
+                        transactionMgr.RollbackTransaction()
                     End If
                 End If
 
@@ -101,8 +103,8 @@ Partial Public Class GerRecebimento
                     recebimento.AdicionarMsgNaoRecebidas(mensagem.ToString + "Motivo: " + resultadoExec.Mensagem + separador + vbNewLine)
                 End If
 
-                ' Receipt requests are collected whether or not the receipt succeeded.
-                If Not IsNothing(assistenteRecebimento.PedidoReceb) Then
+                ' Receipt requests are collected only when the receipt succeeded and was committed.
+                If resultadoExec.Sucesso AndAlso Not IsNothing(assistenteRecebimento.PedidoReceb) Then
                     recebimento.PedidoRecebimento.AddRange(assistenteRecebimento.PedidoReceb)
                 End If
 
