@@ -125,9 +125,9 @@ Namespace Gerenciadores
             Dim dtoRecebimentoAssociativo As New DTORecebimentoAssociativo
             Dim recebimentosSimplificado As New List(Of DTORecebimentoSimplificado)
             Try
-                ' Receipts merge only when all fifteen Key fields are equal, ValorLiquidoRecebido
-                ' included. So receipts that differ only in value stay separate, and the sum below
-                ' is the shared value times the group size. An empty Recebimentos list gives an
+                ' Receipts merge only when all fourteen Key fields are equal. ValorLiquidoRecebido
+                ' is not a Key field, so receipts that differ only in value merge, and the sum below
+                ' adds their values. An empty Recebimentos list gives an
                 ' empty result, and a Nothing list throws.
                 Dim recebimentosAgrupados = recebimentos.Recebimentos.GroupBy(Function(o) New With {
                                   Key .ChaveAud = o.ChaveAuditoria,
@@ -143,7 +143,7 @@ Namespace Gerenciadores
                                   Key .Historico = o.HistContabil,
                                   Key .Categoria = o.CategControleFinancDeposito,
                                   Key .GerarResiduo = o.GerarResiduoDeCorrecao,
-                                  Key .Valor = o.ValorLiquidoRecebido,
+                                  .Valor = o.ValorLiquidoRecebido,
                                   Key .LocalRecebimento = o.LocalRecebimento
                           })
 
@@ -278,18 +278,16 @@ Namespace Gerenciadores
                 EntSaiEmpAplic.EntSai_es = 1
 
                 EntSaiEmpAplic.Obra_es = dtoRecebimentoSimplificado.Parcelas(0).Obra
-                ' Formatting and parsing back drops the time of day. The parse follows the current
-                ' culture, which must read the day before the month for the same date to come
-                ' back.
-                EntSaiEmpAplic.Data_es = Convert.ToDateTime(dtoRecebimentoSimplificado.DataCreditoIntermediarioDigital.ToString("dd/MM/yyyy"))
+                ' Taking only the date part drops the time of day.
+                EntSaiEmpAplic.Data_es = dtoRecebimentoSimplificado.DataCreditoIntermediarioDigital.Date
                 EntSaiEmpAplic.Usuario_es = dtoRecebimentoSimplificado.UsuarioLogado
                 EntSaiEmpAplic.Valor_es = dtoRecebimentoSimplificado.ValorTarifaIntermediario
 
                 EntSaiEmpAplic.Natureza_es = intermediarioDigital.CodCategFinan_idc
                 EntSaiEmpAplic.Cap_es = intermediarioDigital.CapTarifa_idc
                 ' MesPL is the first day of the credit month, so a credit on day 17 of month 08
-                ' gives day 01 of month 08. CDate parses that text with the current culture.
-                EntSaiEmpAplic.MesPL_es = CDate("01/" & Format(dtoRecebimentoSimplificado.DataCreditoIntermediarioDigital, "MM/yyyy"))
+                ' gives day 01 of month 08, whatever the current culture.
+                EntSaiEmpAplic.MesPL_es = New Date(dtoRecebimentoSimplificado.DataCreditoIntermediarioDigital.Year, dtoRecebimentoSimplificado.DataCreditoIntermediarioDigital.Month, 1)
 
                 EntSaiEmpAplic.NumDoc_es = "000"
                 EntSaiEmpAplic.Emissao_es = "Débito C/C"
@@ -402,7 +400,7 @@ Namespace Gerenciadores
                 sql.Append(String.Format(" ,  {0} ", Str(DTOAssistenteRecebimento.Parcelas(0).ValorTaxaBolIntermediario)))
                 sql.Append(String.Format(" ,  '{0}' ", Replace(cobrancaInfo.CodCategFinan_idc, "'", "''")))
                 sql.Append(String.Format(" ,  '{0}' ", Replace(cobrancaInfo.CapTarifa_idc, "'", "''")))
-                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(CDate("01/" & Format(DTOAssistenteRecebimento.DataCreditoIntermediarioDigital, "MM/yyyy")))))
+                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(New Date(DTOAssistenteRecebimento.DataCreditoIntermediarioDigital.Year, DTOAssistenteRecebimento.DataCreditoIntermediarioDigital.Month, 1))))
                 sql.Append("  , '000' ")
                 sql.Append("  , 'Débito C/C' ")
                 sql.Append("  ,  'Tarifa de operação do recebimento do intermediário digital. Nosso N.º do boleto: " & Replace(DTOAssistenteRecebimento.SeuNumeroBoleto, "'", "''") & "'")
