@@ -137,9 +137,9 @@ Partial Public Class GerRecebimento
             .AppendLine("INNER JOIN Prospect")
             .AppendLine("   ON   Prospect.Num_ppt = PropostaVenda.NumPptCliente_pven")
             .AppendLine("INNER JOIN Pessoas")
-            .AppendLine("   ON  Pessoas.cod_pes = Prospect.CodPes_ppt")
+            .AppendLine("   ON  Pessoas.cod_pes = PropostaClientes.CodPes_ppt")
             .AppendLine("LEFT JOIN PesEndereco")
-            .AppendLine("   ON  Prospect.CodPes_ppt = PesEndereco.CodPes_pend")
+            .AppendLine("   ON  PropostaClientes.CodPes_ppt = PesEndereco.CodPes_pend")
             ' Only the billing address type is joined. A person without one still appears, with
             ' NULL address fields.
             .AppendLine("   AND PesEndereco.Tipo_pend = 1 /* TIPO DE ENDEREÇO DE COBRANÇA */")
