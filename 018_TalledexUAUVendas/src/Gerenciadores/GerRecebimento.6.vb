@@ -265,6 +265,8 @@ Partial Public Class GerRecebimento
                     DistribuirParteParcela(dtoRecebimento.Parcelas, dtoRecebimentoSimplificado.ValorLiquidoRecebido)
                 Case EnumeradoresVenda.TipoRecebimento.TotalParcParteRes, EnumeradoresVenda.TipoRecebimento.TotalResiduo
                     resultado.AddMensagem("Não é possível realizar recebimento avulso para as opções Total parcelas e parte do residuo e Total do residuo")
+                    resultado.Sucesso = False
+                    Return resultado
             End Select
 
             If resultado.Mensagem.Length > 0 Then
