@@ -64,12 +64,12 @@ Namespace Gerenciadores
                         tr.BeginTransaction()
                         If assistente.OrigemRecebimento = OrigemRecebimento.Venda Then
                             resultado = Me.RealizarRecebimento(assistente, formaPagamento)
-                            ' The order requests are added before the commit decision, so they are
-                            ' collected even when this receipt is rolled back.
-                            recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
+                            ' The order requests are collected only when this receipt succeeds and
+                            ' will be committed.
+                            If resultado.Sucesso = True Then recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
                         Else
                             resultado = Me.RealizarRecebimentoProposta(assistente, formaPagamento)
-                            recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
+                            If resultado.Sucesso = True Then recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
                         End If
 
 
@@ -169,7 +169,7 @@ Namespace Gerenciadores
                         InsertDeposito = recebimento.Clone
                         ' The total is taken before any receipt in the group is renumbered; for
                         ' example, receipts of 100 and 50 in group 3 give a deposit of 150.
-                        InsertDeposito.ValorDeposito = ListaRecebimentosVenda.Where(Function(o) o.NumeroDeposito = NumeroDepositoAux).Sum(Function(v) v.ValorDeposito)
+                        InsertDeposito.ValorDeposito = ListaRecebimentosVenda.SkipWhile(Function(o) o IsNot recebimento).TakeWhile(Function(o) o.NumeroDeposito = NumeroDepositoAux).Sum(Function(v) v.ValorDeposito)
 
                         ' Deposit numbers come from a counter kept per bank and company.
                         numeroDeposito = CType(New GerNumControl().GeraNumControl("DEPOSITO-" & InsertDeposito.Banco, InsertDeposito.Empresa), Integer)
@@ -219,7 +219,7 @@ Namespace Gerenciadores
 
                         Dim InsertDeposito As New DTORecebimentosDoDeposito
                         InsertDeposito = recebimento.Clone
-                        InsertDeposito.ValorDeposito = ListaRecebimentosProposta.Where(Function(o) o.NumeroDeposito = NumeroDepositoAux).Sum(Function(v) v.ValorDeposito)
+                        InsertDeposito.ValorDeposito = ListaRecebimentosProposta.SkipWhile(Function(o) o IsNot recebimento).TakeWhile(Function(o) o.NumeroDeposito = NumeroDepositoAux).Sum(Function(v) v.ValorDeposito)
 
                         ' Proposal groups draw from a single per-company financial-control
                         ' counter, not from a per-bank deposit counter.
