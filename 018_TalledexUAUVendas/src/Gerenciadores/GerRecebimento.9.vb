@@ -294,9 +294,9 @@ Partial Public Class GerRecebimento
         sql.AppendFormat("    , '{0}'", Replace(recebimentoDeDeposito.NaturezaControleFinanc, "'", "''"))
         sql.AppendFormat("    , '{0}'", Replace(recebimentoDeDeposito.CapControleFinanc, "'", "''"))
         ' Accounting month is the first day of the conciliation month, so a conciliation on day 17
-        ' of month 03 gives day 01 of month 03. CDate reads this string with the current culture,
-        ' so the result is the first of the month only where the culture puts the day first.
-        sql.AppendFormat("    ,  {0} ", FormatarDataBD(CDate("01/" & Format(recebimentoDeDeposito.DataConciliacao, "MM/yyyy")), False))
+        ' of month 03 gives day 01 of month 03. The date is built from its year and month, so the
+        ' result does not depend on the current culture.
+        sql.AppendFormat("    ,  {0} ", FormatarDataBD(New Date(recebimentoDeDeposito.DataConciliacao.Year, recebimentoDeDeposito.DataConciliacao.Month, 1), False))
         sql.AppendFormat("    , '{0}' ", "")
         sql.AppendFormat("    , '{0}'", "Crédito C/C")
         ' A blank or whitespace-only history is stored as NULL, not as an empty string.
