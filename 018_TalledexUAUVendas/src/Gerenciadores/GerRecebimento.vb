@@ -32,9 +32,9 @@ Namespace Gerenciadores
                     .Banco = dtoRecebimentoSimplificado.Banco
                     .Conta = dtoRecebimentoSimplificado.Conta
                     .DataParcelaPreDatada = dtoRecebimentoSimplificado.DataParcelaPreDatada
-                    ' Formatting to "dd/MM/yyyy" and converting back drops the time of day, so the
+                    ' Taking only the date part drops the time of day, so the
                     ' receipt date keeps only the calendar day.
-                    .DataRecebimento = CDate(Format(dtoRecebimentoSimplificado.DataRecebimento, "dd/MM/yyyy"))
+                    .DataRecebimento = CDate(dtoRecebimentoSimplificado.DataRecebimento).Date
                     .Empresa = dtoRecebimentoSimplificado.Empresa
                     .HistContabil = dtoRecebimentoSimplificado.HistContabil
 
@@ -136,7 +136,7 @@ Namespace Gerenciadores
                                                                              dtoRecebimentoSimplificado.DataCalculo, dtoRecebimentoSimplificado.DataRecebimento,
                                                                              dtoRecebimentoSimplificado.OrigemRecebimento)
                         For Each dtoRecebimentoParc As DTOs.Recebimento.DTORecebimentoParcela In itensDTORecebimento
-                            Dim itensFiltrados = dtoRecebimentoSimplificado.Parcelas.Where(Function(x) x.NumeroContrato.Equals(chaveObraContratoArray(1)) And x.Obra.Equals(chaveObraContratoArray(0),
+                            Dim itensFiltrados = dtoRecebimentoSimplificado.Parcelas.Where(Function(x) x.NumeroContrato.Equals(CInt(chaveObraContratoArray(1))) And x.Obra.Equals(chaveObraContratoArray(0),
                                                            StringComparison.CurrentCultureIgnoreCase)).
                             Select(Function(parcelas) parcelas)
                             For Each parc As DTOs.Recebimento.DTORecebimentoParcelaSimplificada In itensFiltrados
@@ -149,10 +149,10 @@ Namespace Gerenciadores
                         Next
 
                         ' Recalcula o juros e desconto para aplicar o centavo de arredondamento
-                        If dtoRecebimentoSimplificado.EhRecebimentoIntermediario Then
+                        If dtoRecebimentoSimplificado.EhRecebimentoIntermediario AndAlso chaveObraContrato.Equals(chavesObraContrato(chavesObraContrato.Count - 1)) Then
                             ' The total is rounded to cents before the comparison, so only
                             ' cent-level differences remain.
-                            Dim totalJurosEDesconto As Double = Math.Round(itensDTORecebimento.Sum(Function(p) p.ValorLiquidoReceber), 2)
+                            Dim totalJurosEDesconto As Double = Math.Round(dtoRecebimento.Parcelas.Sum(Function(p) p.ValorLiquidoReceber), 2)
                             ' Any cent difference between the amount received and the rounded
                             ' total is moved into a surcharge or a discount. Example: 100.01
                             ' received against 100.00 gives a surcharge of 0.01.
