@@ -210,17 +210,17 @@ Partial Public Class GerRenegociacao
                                                                 .Fields("CarenciaAtrasoCorrecao_ven").Value, _
                                                                 IIf(.Fields("AntecipaCorrecao_ven").Value = 1, "SIM", "NÃO")) & "", _
                                         Choose(J, _
-                                                                IIf(IsDBNull(.Fields("DataIniContrato_Ven").Value), _
-                                                                        String.Empty, Format(.Fields("DataIniContrato_Ven").Value.ToString, "dd/MM/yyyy")) & "", _
-                                                                IIf(IsDBNull(.Fields("DataFimContrato_Ven").Value), _
-                                                                        String.Empty, Format(.Fields("DataFimContrato_Ven").Value.ToString, "dd/MM/yyyy")) & ""), _
+                                                                If(IsDBNull(.Fields("DataIniContrato_Ven").Value), _
+                                                                        String.Empty, Format(.Fields("DataIniContrato_Ven").Value, "dd/MM/yyyy")) & "", _
+                                                                If(IsDBNull(.Fields("DataFimContrato_Ven").Value), _
+                                                                        String.Empty, Format(.Fields("DataFimContrato_Ven").Value, "dd/MM/yyyy")) & ""), _
                                         Choose(J, _
                                                                 .Fields("NomeSegIncendio_ven").Value & ""), _
                                         Choose(J, _
                                                                 .Fields("ApoliceSegIncendio_ven").Value & "", _
                                                                 Format(.Fields("ValSegIncendio_ven").Value, "standard") & "", _
-                                                                IIf(IsDBNull(.Fields("DataVencSegIncendio_ven").Value), _
-                                                                        "", Format(.Fields("DataVencSegIncendio_ven").Value.ToString, "dd/mm/yyyy")) & ""), _
+                                                                If(IsDBNull(.Fields("DataVencSegIncendio_ven").Value), _
+                                                                        "", Format(.Fields("DataVencSegIncendio_ven").Value, "dd/MM/yyyy")) & ""), _
                                         Choose(J, _
                                                                 .Fields("HistLanc_ven").Value & ""), _
                                         Choose(J, _
