@@ -232,7 +232,7 @@ Partial Public Class GerRenegociacao
                     .Append(" VALUES ")
                     .Append("(" & dtoSeguro.Empresa & ", '" & Replace(dtoSeguro.Obra, "'", "''") & "', " & dtoSeguro.NumeroVenda & ", " & dtoVendasSeguro.TipoDeSeguro & ", ")
                     ' The insurance value is divided by 100 before storing, so 150 becomes 1.5.
-                    .Append(dtoVendasSeguro.TipoDoValorDoSeguro & ", " & Str(dtoVendasSeguro.ValorSeguro / 100) & ", '" & Replace(dtoVendasSeguro.UsuarioDeCadastro, "'", "''") & "', " & dtoVendasSeguro.DataDeCadastro & ", '" & Replace(dtoVendasSeguro.Cap, "'", "''") & "')")
+                    .Append(dtoVendasSeguro.TipoDoValorDoSeguro & ", " & Str(dtoVendasSeguro.ValorSeguro / 100) & ", '" & Replace(dtoVendasSeguro.UsuarioDeCadastro, "'", "''") & "', '" & Strings.Format(dtoVendasSeguro.DataDeCadastro, "MM/dd/yyyy") & "', '" & Replace(dtoVendasSeguro.Cap, "'", "''") & "')")
 
                     repVendasSeguro.ExecuteSql(sql.ToString())
 
