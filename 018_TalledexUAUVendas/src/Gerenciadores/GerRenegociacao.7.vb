@@ -37,8 +37,8 @@ Namespace Gerenciadores
             Dim lngCont As Integer
 
             Try
-                ' Each header's length is also the fixed width of that column's cells, so renaming
-                ' a header changes how much of every value is shown.
+                ' Each header's length is also the minimum width of that column's cells, so renaming
+                ' a header changes how much padding every value gets.
                 o_ColunasCom = New String() {"Tipo", "Por taxa", "Valor", "CAP"}
                 sbDetalhe.Clear()
                 For lngCont = 0 To UBound(o_ColunasCom)
@@ -67,11 +67,10 @@ Namespace Gerenciadores
                                                  Format(.Fields("Valor_vseg").Value, "Standard")),
                                              .Fields("Cap_vseg").Value)
 
-                            ' LSet pads with spaces or cuts to the header width. For example, "0 -
-                            ' Não" becomes eight characters under "Por taxa", and the five-wide
-                            ' "Valor" column shows only the first five characters of a longer
-                            ' amount.
-                            strTemp = LSet(strTemp, sbDetalhe.Length)
+                            ' PadRight pads with spaces to the header width and never cuts. For
+                            ' example, "0 - Não" becomes eight characters under "Por taxa", and an
+                            ' amount longer than the five-wide "Valor" column is shown whole.
+                            strTemp = strTemp.PadRight(sbDetalhe.Length)
 
                             sb.Append(strTemp & vbTab)
                         Next
