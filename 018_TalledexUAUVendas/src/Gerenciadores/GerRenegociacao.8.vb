@@ -343,7 +343,7 @@ Partial Public Class GerRenegociacao
                         .AppendLine($"{"Parcela",-15} {"Parc. Geral",-15} {"Tipo",-15}")
                         Do While recebAuto.DefaultView.EOF = False
 
-                            .AppendLine($"{recebAuto.GetColumn("NumParcPrc_Rea"),-15} {recebAuto.GetColumn("NumParcGerPrc_Rea"),-15} {recebAuto.GetColumn("TipoPrc_Rea"),15}")
+                            .AppendLine($"{recebAuto.GetColumn("NumParcPrc_Rea"),-15} {recebAuto.GetColumn("NumParcGerPrc_Rea"),-15} {recebAuto.GetColumn("TipoPrc_Rea"),-15}")
                             recebAuto.DefaultView.MoveNext()
                         Loop
                     End With
