@@ -309,6 +309,9 @@ Namespace Gerenciadores
                     'Atualiza o número da apuração na Retenção
                     Me.AtualizarApuracaoNoRepasse(3, agrupamento.Empresa, agrupamento.Venda, agrupamento.Pessoa, agrupamento.DataRecebimento, codigoApuracao)
 
+                Else
+                    oTransactionMgr.RollbackTransaction()
+                    Return
                 End If
 
                 oTransactionMgr.CommitTransaction()
@@ -698,6 +701,7 @@ Namespace Gerenciadores
                 str.AppendLine(" GROUP BY CustasProprietarioDivisao.Empresa_cpd, Recebidas.Obra_Rec, CustasProprietarioDivisao.CodPes_cpd, ")
                 str.AppendLine("          Recebidas.NumVend_Rec, Recebidas.Data_Rec, VendasRecebidas.NumCsf_vrec, Pessoas.tipo_pes, ")
                 str.AppendLine("          COALESCE(Bairro.NumCid_brr, Empresas.NumCid_emp) ")
+                str.AppendLine(" ORDER BY CustasProprietarioDivisao.Empresa_cpd, Recebidas.Obra_Rec, Recebidas.NumVend_Rec, CustasProprietarioDivisao.CodPes_cpd, Recebidas.Data_Rec ")
 
 
                 Return str.ToString()
