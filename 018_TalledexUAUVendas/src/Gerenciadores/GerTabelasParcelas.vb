@@ -316,7 +316,7 @@ Namespace Gerenciadores
                                             ByVal NomeBDUAU As String) As Boolean
 
             Dim sb As New StringBuilder
-            Dim rst As UAUADODB.Recordset
+            Dim rst As UAUADODB.Recordset = Nothing
 
             Dim path As String = ""
 
@@ -373,7 +373,8 @@ Namespace Gerenciadores
                     sb.Clear()
 
                     'Seta o usuário como dono do banco
-                    sb.AppendFormat("sp_adduser 'usruau','usruau','db_owner'")
+                    ' A blank usuarioSql falls back to usruau, the default SQL user.
+                    sb.AppendFormat("sp_adduser '{0}','{0}','db_owner'", If(String.IsNullOrWhiteSpace(usuarioSql), "usruau", usuarioSql).Replace("'", "''"))
                     Conexao.Execute(sb.ToString, , -1)
 
                 End If
@@ -382,6 +383,10 @@ Namespace Gerenciadores
 
             Catch ex As Exception
                 Throw
+            Finally
+                If rst IsNot Nothing Then
+                    rst.Close()
+                End If
             End Try
 
         End Function
