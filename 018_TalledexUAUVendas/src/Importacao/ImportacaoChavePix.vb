@@ -69,18 +69,19 @@ Public Class ImportacaoChavePix : Implements IDisposable
             Dim linhaExcel As Integer = 1
 
             While Not recordSet.EOF
-                ' The database checks run before the field checks. A row whose account is unknown
-                ' or whose key is already registered is skipped and not added to the list.
-                If ValidaCamposNoBancoDeDados(recordSet.Fields("CONTA").Value, recordSet.Fields("EMPRESA").Value, recordSet.Fields("BANCO").Value, recordSet.Fields("CHAVE").Value, resultado, linhaExcel) Then
+                ' The database checks run before the field checks when company and bank are numeric.
+                ' A row whose account is unknown or whose key is already registered is skipped and
+                ' not added to the list.
+                ' An empty cell is read as DBNull, and & "" turns it into an empty string.
+                If Not IsNumeric(recordSet.Fields("EMPRESA").Value) OrElse Not IsNumeric(recordSet.Fields("BANCO").Value) OrElse ValidaCamposNoBancoDeDados(recordSet.Fields("CONTA").Value & "", recordSet.Fields("EMPRESA").Value, recordSet.Fields("BANCO").Value, recordSet.Fields("CHAVE").Value & "", resultado, linhaExcel) Then
 
-                    ValidaCampoEmpresa(recordSet.Fields("EMPRESA").Value, resultado, linhaExcel)
-                    ValidaCampoBanco(recordSet.Fields("BANCO").Value, resultado, linhaExcel)
-                    ValidaCampoConta(recordSet.Fields("CONTA").Value, resultado, linhaExcel)
-                    ValidaCampoTipo(recordSet.Fields("TIPO").Value, resultado, linhaExcel)
-                    ValidaCampoChave(recordSet.Fields("CHAVE").Value, resultado, linhaExcel, chavesPixAdicionadas)
-                    ' Each check overwrites Mensagem, so if several fields on a row fail, only the
-                    ' last failing check's message remains. The first row that fails any field
-                    ' check ends the scan.
+                    ValidaCampoEmpresa(recordSet.Fields("EMPRESA").Value & "", resultado, linhaExcel)
+                    ValidaCampoBanco(recordSet.Fields("BANCO").Value & "", resultado, linhaExcel)
+                    ValidaCampoConta(recordSet.Fields("CONTA").Value & "", resultado, linhaExcel)
+                    ValidaCampoTipo(recordSet.Fields("TIPO").Value & "", resultado, linhaExcel)
+                    ValidaCampoChave(recordSet.Fields("CHAVE").Value & "", resultado, linhaExcel, chavesPixAdicionadas)
+                    ' Each failing check adds its message to Mensagem. The first row that fails
+                    ' any field check ends the scan.
                     If resultado.Mensagem.Length > 0 Then
                         Exit Sub
                     End If
@@ -114,7 +115,6 @@ Public Class ImportacaoChavePix : Implements IDisposable
 
             If Not ger.ValidaCadastroEmpresaBancoConta(conta_banco, empresa_banco, numero_banco) Then
                 resultado.Mensagem = String.Format("Para a linha {0} a Conta: {1}, Banco: {2}, Empresa: {3} não foi encontrado na base de dados. ", linhaExcel, conta_banco, numero_banco, empresa_banco)
-                linhaExcel += 1
                 Return False
             End If
 
@@ -124,7 +124,6 @@ Public Class ImportacaoChavePix : Implements IDisposable
             ' names the account that holds it.
             If Not chavePixBanco.DefaultView.EOF Then
                 resultado.Mensagem = String.Format("Para a linha {0} a Chave pix {1} já está cadastrada para Empresa: {2}, Banco: {3}, Conta: {4}.", linhaExcel, chavePix, chavePixBanco.DefaultView.Fields("Empresa_cpix").Value, chavePixBanco.DefaultView.Fields("Banco_cpix").Value, chavePixBanco.DefaultView.Fields("Conta_cpix").Value)
-                linhaExcel += 1
                 Return False
             End If
 
