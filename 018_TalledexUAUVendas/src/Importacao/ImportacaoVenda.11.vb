@@ -103,17 +103,18 @@ Partial Public Class ImportacaoVenda
                             If vendaAtual.DataCancelamento.Value > Date.MinValue Then
                                 ' Keys are "Empresa|Obra|Numero", e.g. "1|OB01|25". The second
                                 ' lookup maps Historico.NumNovaVenda, the sale that received the
-                                ' right, through the same dictionary. The key must be present or
+                                ' right, through the same dictionary. Without renumbering, the
+                                ' file's numbers are used; with it, the key must be present or
                                 ' the lookup throws and the catch rolls back.
-                                gerVendaBase.GerenciarGravacaoHistVenda(vendaAtual.Empresa, vendaAtual.Obra, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), usuario, vendaAtual.DataCancelamento, CDate(vendaAtual.DataCancelamento), Helpers.EnumTipoHistorico.Cancelamento, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Historico.NumNovaVenda)), 0, 0, 0, False, If(vendaAtual.Historico.DataAssinatura, Date.MinValue), If(vendaAtual.DataCessaoDeDireito, Date.MinValue))
+                                gerVendaBase.GerenciarGravacaoHistVenda(vendaAtual.Empresa, vendaAtual.Obra, If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), CInt(vendaAtual.Numero)), usuario, vendaAtual.DataCancelamento, CDate(vendaAtual.DataCancelamento), Helpers.EnumTipoHistorico.Cancelamento, If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Historico.NumNovaVenda)), CInt(vendaAtual.Historico.NumNovaVenda)), 0, 0, 0, False, If(vendaAtual.Historico.DataAssinatura, Date.MinValue), If(vendaAtual.DataCessaoDeDireito, Date.MinValue))
                             End If
                         End If
                         If vendaAtual.VendaVinculada IsNot Nothing Then
 
 
-                            gerVendaBase.AlterarRecebidasParaContasReceberHist(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)))
+                            gerVendaBase.AlterarRecebidasParaContasReceberHist(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), CInt(vendaAtual.Numero)))
 
-                            gerVendaBase.CriarContasReceberHistComissao(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)))
+                            gerVendaBase.CriarContasReceberHistComissao(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), CInt(vendaAtual.Numero)))
 
                         End If
 
@@ -156,6 +157,7 @@ Partial Public Class ImportacaoVenda
             ' verificação número máximo permitido de vendas
             Const numeroMaximoDeVendasPermitido As Integer = 50
 
+            _retornoImportacaoVendaXml.ListaDeInconsistencias.Clear()
             ' This counts every element named "Venda" anywhere in the document, before schema
             ' validation. With a limit of 50, a file with 51 is rejected without calling importar.
             If XmlVendas.GetElementsByTagName("Venda").Count > numeroMaximoDeVendasPermitido Then
