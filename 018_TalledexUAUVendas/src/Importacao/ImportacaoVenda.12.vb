@@ -117,11 +117,11 @@ Namespace Importacao
                                     "WHERE  TABLE_NAME = '" & DicionarioTraducaoPlanilhaParaTabelaBD(NomePlanilha).ToString() & "' AND COLUMN_NAME = '" & item.NomeColunaBD & "'"
 
                     rsTabela.Open(sqlBusca, DAL.UAUADODBUtil.Cnuau, UAUADODB.CursorTypeEnum.adOpenStatic, UAUADODB.LockTypeEnum.adLockReadOnly)
-                    ' Only varchar gets a length from the real table. Any other type found there,
-                    ' including numeric, is handled by the branch below and written either with
-                    ' (precision,scale) or with no size.
+                    ' Only varchar, nvarchar and char get a length from the real table. Any other
+                    ' type found there, including numeric, is handled by the branch below and
+                    ' written either with (precision,scale) or with no size.
                     If Not rsTabela.EOF Then
-                        If rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_VARCHAR Then
+                        If rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_VARCHAR OrElse rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_NVARCHAR OrElse rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_CHAR Then
                             tamanhoBD = "(" & rsTabela.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
                         ElseIf rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_NUMERIC Then
                             tamanhoBD = "(" & rsTabela.Fields("NUMERIC_PRECISION").Value & "," & rsTabela.Fields("NUMERIC_SCALE").Value & ")"
