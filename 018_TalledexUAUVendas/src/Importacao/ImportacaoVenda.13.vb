@@ -52,6 +52,12 @@ Partial Public Class ImportacaoVenda
 
     End Function
 
+    Private Function RetornarNumeroVendaImportada(ByVal dicionario As Dictionary(Of String, Integer), ByVal empresa As Object, ByVal obra As Object, ByVal numero As Object) As Integer
+        Dim numeroMapeado As Integer
+        If dicionario.TryGetValue(MontarKeyDoDicionarioTrocarNumeroVenda(CShort(empresa), CStr(obra), CInt(numero)), numeroMapeado) Then Return numeroMapeado
+        Return CInt(numero)
+    End Function
+
     Private Function ValidarEPersistirDadosEmTabelaTemporaria(ByVal NumLinha As Integer, _
                                                               ByRef arrayDadosPlan As List(Of String), _
                                                               ByVal nomeTabelaTemp As String, _
@@ -134,7 +140,7 @@ Partial Public Class ImportacaoVenda
                                             ImportacaoVenda.TIPO_DADOS_BD_NTEXT
                                         ' VARCHAR
 
-                                        sValues &= "'" & arrayCampos(indCampo).ToString.Replace("¦", "|").Replace("'", "´") & "'|"
+                                        sValues &= "'" & arrayCampos(indCampo).ToString.Replace("'", "´") & "'|"
                                         ' verifica obrigatoriedade
                                         If ((campoEGrupoExcelDTO.Obrigatorio) And ((arrayCampos(indCampo).ToString Is Nothing) Or (arrayCampos(indCampo).Length = 0))) Then
                                             _inconsistencias.Add(String.Concat("Planilha: [" & nomePlanilha & "] - linha: ", numeroLinha.ToString, " -> ", "O campo [", campoEGrupoExcelDTO.NomeColunaExcel, "] é de preenchimento obrigatório."))
@@ -253,7 +259,7 @@ Partial Public Class ImportacaoVenda
                     End If
 
                     Dim command As UAUADODB.Connection = Talledex.UAU.DAL.UAUADODBUtil.Cnuau
-                    command.Execute(sSql & sValues.TrimEnd("|"c).Replace("|", ",") & ");")
+                    command.Execute(sSql & sValues.TrimEnd("|"c).Replace("|", ",").Replace("¦", "|") & ");")
 
                 End If
             Next
@@ -412,7 +418,7 @@ Partial Public Class ImportacaoVenda
                         End If
                     End If
 
-                    If gervenda.ValidarListaDeVendas(vendasImportadas, dto.AlterarNumeracaoDasVendas, lPvns, True, 0) Then
+                    If gervenda.ValidarListaDeVendas(vendasImportadas, dto.AlterarNumeracaoDasVendas, lPvns, True, 0) AndAlso _inconsistencias.Count = 0 Then
 
                         transactionMgr.BeginTransaction()
 
@@ -442,12 +448,12 @@ Partial Public Class ImportacaoVenda
                                         _gerVendaHist.GerenciarGravacaoHistVenda(
                                                                                 venda.Empresa,
                                                                                 venda.Obra,
-                                                                                dicionarioNovaVendaDeAcordoComVendaAtual(String.Format("{0}|{1}|{2}", venda.Empresa, venda.Obra, venda.Numero)),
+                                                                                RetornarNumeroVendaImportada(dicionarioNovaVendaDeAcordoComVendaAtual, venda.Empresa, venda.Obra, venda.Numero),
                                                                                 dto.UsuarioDaImportacao,
                                                                                 venda.DataCancelamento,
                                                                                 venda.DataCancelamento,
                                                                                 2,
-                                                                                dicionarioNovaVendaDeAcordoComVendaAtual(String.Format("{0}|{1}|{2}", venda.Empresa, venda.Obra, venda.Historico.NumNovaVenda)), 0.0, 0.0, 0.0, False,
+                                                                                RetornarNumeroVendaImportada(dicionarioNovaVendaDeAcordoComVendaAtual, venda.Empresa, venda.Obra, venda.Historico.NumNovaVenda), 0.0, 0.0, 0.0, False,
                                                                                 If(Not venda.Historico.DataAssinatura.HasValue, DateTime.MinValue, venda.Historico.DataAssinatura),
                                                                                 If(Not venda.DataCessaoDeDireito.HasValue, DateTime.MinValue, venda.DataCessaoDeDireito))
                                     End If
@@ -459,13 +465,13 @@ Partial Public Class ImportacaoVenda
                                         venda.Empresa,
                                         venda.Obra,
                                         venda.Numero,
-                                        dicionarioNovaVendaDeAcordoComVendaAtual(String.Format("{0}|{1}|{2}", venda.Empresa, venda.Obra, venda.Numero)))
+                                        RetornarNumeroVendaImportada(dicionarioNovaVendaDeAcordoComVendaAtual, venda.Empresa, venda.Obra, venda.Numero))
 
                                     _gerVendaHist.CriarContasReceberHistComissao(
                                         venda.Empresa,
                                         venda.Obra,
                                         venda.Numero,
-                                        dicionarioNovaVendaDeAcordoComVendaAtual(String.Format("{0}|{1}|{2}", venda.Empresa, venda.Obra, venda.Numero)))
+                                        RetornarNumeroVendaImportada(dicionarioNovaVendaDeAcordoComVendaAtual, venda.Empresa, venda.Obra, venda.Numero))
                                 End If
 
                             Next
