@@ -31,7 +31,7 @@ Namespace Importacao
                 Expoente = CInt(NumeroExp.Substring((PosicaoDoExpoente + "E-".Length) - 1))
                 ' The mantissa's digits are taken as if a single digit came before its point;
                 ' "1.5" and "15" yield the same digits.
-                NumeroConv = "0," & StrDup(Expoente - 1, "0") & num.ToString().Replace(",", "").Replace(".", "")
+                NumeroConv = If(num < 0, "-", "") & "0," & StrDup(Expoente - 1, "0") & Math.Abs(num).ToString().Replace(",", "").Replace(".", "")
             Else
                 NumeroConv = CDec(NumeroExp.Replace(".", ","))
             End If
@@ -328,9 +328,9 @@ Namespace Importacao
             Dim numeroVenda1 As Integer = 0
             For Each objIten As KeyValuePair(Of String, Integer) In dicionarioDeParaDeVendas
                 chave = (Empresa & "|" & Obra & "|").CustomToUpper().ToString
-                ' The key is matched with Contains, which is case-sensitive. The upper-cased
+                ' The key is matched by its prefix, which is case-sensitive. The upper-cased
                 ' prefix therefore only matches keys that were stored upper-case.
-                If objIten.Key.Contains(chave) Then
+                If objIten.Key.StartsWith(chave, StringComparison.Ordinal) Then
                     If objIten.Value.Equals(NumeroVenda) Then
                         numeroVenda1 = objIten.Key.Split("|")(2)
                         Exit For
