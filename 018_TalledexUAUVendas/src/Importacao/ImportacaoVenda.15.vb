@@ -31,7 +31,8 @@ Partial Public Class ImportacaoVenda
     ''' <summary>
     ''' Renames the DataSet tables to sheet names and copies each one into its own SQL Server table.
     ''' Returns False when there are no tables or PrepararDataSetImportacao fails. Any exception
-    ''' also gives False and adds no message.
+    ''' also gives False and adds its message to the import log, not to _inconsistencias: the caller
+    ''' then falls back to reading sheet by sheet, which an inconsistency would stop.
     ''' </summary>
     Private Function GravarDataSetTabelasImportacao(ds As DataSet, ID As String) As Boolean
         Try
@@ -70,7 +71,8 @@ Partial Public Class ImportacaoVenda
 
                 ' Drops a table left by an earlier run so the CREATE below does not collide with
                 ' it.
-                Comando.ExecuteSql(String.Format("IF OBJECT_ID(N'..{0}',N'U') IS NOT NULL DROP TABLE {1}",
+                Comando.ExecuteSql(String.Format("IF OBJECT_ID(N'{0}..{1}',N'U') IS NOT NULL DROP TABLE {2}",
+                                                 IIf(String.IsNullOrEmpty(guidTabela), "TEMPDB", String.Empty),
                                                  tabelaComSufixo,
                                                  tabelaComSufixo),, UAUADODB.CommandTypeEnum.adCmdText)
 
@@ -87,6 +89,7 @@ Partial Public Class ImportacaoVenda
             GravarDataSetTabelasImportacao = True
         Catch ex As Exception
             ' Tables created before the failure stay until ApagarTabelasImportacao runs.
+            Me._logImportacao.Add(DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss") & " - Houve problemas para gravar as tabelas de importação: " & ex.Message)
             GravarDataSetTabelasImportacao = False
         End Try
 
