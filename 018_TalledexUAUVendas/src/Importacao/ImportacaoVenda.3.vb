@@ -222,12 +222,13 @@ Namespace Importacao
         End Function
 
         ''' <summary>
-        ''' The recordset is closed only after every row has been read and no error has occurred.
+        ''' The recordset is closed in Finally, on success or on error.
         ''' </summary>
         Private Function PreencherProrrogacoesDaParcela(rsProrrogacoes As Recordset) As List(Of Venda.ProrrogacaoDaParcela)
             Dim prorrogacoes As New List(Of Venda.ProrrogacaoDaParcela)
             Dim prorrogacao As Venda.ProrrogacaoDaParcela
 
+            Try
             Do While (rsProrrogacoes.EOF = False)
                 prorrogacao = New Venda.ProrrogacaoDaParcela
 
@@ -244,8 +245,10 @@ Namespace Importacao
                 rsProrrogacoes.MoveNext()
 
             Loop
+            Finally
             rsProrrogacoes.Close()
             rsProrrogacoes = Nothing
+            End Try
 
 
             Return prorrogacoes
