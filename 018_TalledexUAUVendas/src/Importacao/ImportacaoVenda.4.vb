@@ -146,10 +146,10 @@ Partial Public Class ImportacaoVenda
                                        ByVal ValorAReceber As Object, _
                                        ByVal TipoDadosEsperado As String, _
                                        Optional ByVal ValoresPossiveis As String = "")
-        ' ValorAReceber must not be Nothing, since its ToString is embedded in the message.
+        ' ValorAReceber may be Nothing, in which case the message shows an empty value.
         Dim Erro As String = String.Empty
         Erro = "Dados informados incompatíveis. Planilha: '" & Planilha & "', Coluna: '" & NomeColunaExcel & "', " & _
-                        ", Valor inválido: '" & ValorAReceber.ToString & "', Valor esperado: '" & TipoDadosEsperado & "'"
+                        ", Valor inválido: '" & If(ValorAReceber Is Nothing, String.Empty, ValorAReceber.ToString) & "', Valor esperado: '" & TipoDadosEsperado & "'"
         ' The list of accepted values is appended only when one was supplied, which happens for
         ' enum range errors.
         If ValoresPossiveis <> String.Empty Then
