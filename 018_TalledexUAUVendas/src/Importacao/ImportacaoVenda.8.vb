@@ -224,7 +224,6 @@ Partial Public Class ImportacaoVenda
             W_hoja = W_Libro.Worksheets.Add()
 
             Dim PlanilhaVinculoVendas As Microsoft.Office.Interop.Excel.Worksheet = W_Libro.Worksheets.Add()
-            W_Libro.Worksheets.Add()
             Dim PlanilhaDescontoImpostoVenda As Microsoft.Office.Interop.Excel.Worksheet = W_Libro.Worksheets.Add()
             Dim PlanilhaDescontoCusta As Microsoft.Office.Interop.Excel.Worksheet = W_Libro.Worksheets.Add()
             Dim PlanilhaDescontoCondicionalVinculado As Microsoft.Office.Interop.Excel.Worksheet = W_Libro.Worksheets.Add()
