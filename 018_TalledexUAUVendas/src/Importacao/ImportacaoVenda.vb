@@ -404,6 +404,7 @@ Namespace Importacao
                     _inconsistencias.Add($"Planilha [{ PLAN_VENDASVINCULO }] -> Empresa: {empresa}, Obra: {obra}, Venda: {numeroVenda} - Não é possível haver mais do que uma venda vinculada. Verifique.")
                     houveErroDeValidacao = True
 
+                    rs.Close()
                     Return Nothing
                 End If
 
