@@ -508,22 +508,18 @@ Partial Public Class ImportacaoVenda
         Dim nomeDasColunas As String() = colunas.Cast(Of DataColumn).Select(Function(c) c.ColumnName.CustomToLower).ToArray
         Dim colunasAEncontrar As String() = DicionarioDePlanilhasDeImportacaoDeVendas(referecia).Select(Function(x) x.Value.NomeColunaExcel.CustomToLower).ToArray
 
-        ' Every path inside the loop returns, so only the first column of the sheet decides the
-        ' result. With columns "Obra" and "Xyz" and a registered "obra", the answer is True. If
-        ' "Xyz" came first, the answer would be False.
+        ' Every column of the sheet must be registered. With columns "Obra" and "Xyz" and only
+        ' "obra" registered, the answer is False whatever the column order.
         For Each colunaAEncontrar As String In nomeDasColunas
 
-            If colunasAEncontrar.Contains(colunaAEncontrar) = True Then
+            If colunasAEncontrar.Contains(colunaAEncontrar) = False Then
 
-                Return True
-
-            Else
-
-                ' A sheet with no columns never enters the loop and falls through to the Boolean
-                ' default, False.
                 Return False
             End If
         Next
+
+        ' A sheet with no columns never enters the loop and gives False.
+        Return nomeDasColunas.Length > 0
 
     End Function
 
