@@ -225,7 +225,7 @@ Partial Public Class ImportacaoVenda
                 If Rst.RecordCount = 0 Then
                     _inconsistencias.Add("Não foi encontrado nenhum registro de vendas na planilha 'Vendas'.")
 
-                    Return False
+                    Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
                 End If
 
                 ' The remaining sheets are extracted one by one only in driver mode. Any failed
@@ -238,7 +238,7 @@ Partial Public Class ImportacaoVenda
 
                     If ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_CONTASRECEBER, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -247,7 +247,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_ITENSVENDA, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -255,7 +255,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_PLANOINDEXADOR, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -263,7 +263,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_VENDACLIENTES, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -274,7 +274,7 @@ Partial Public Class ImportacaoVenda
                     'Decidi forçar inicialmente
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_RECEBIDAS, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -284,7 +284,7 @@ Partial Public Class ImportacaoVenda
                     'Decidi forçar inicialmente
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_RECEBIMENTOS, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -294,7 +294,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_COMENTARIOS, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -303,7 +303,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_CONTROLECOMISSAO, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -313,7 +313,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_VENDASSEGURO, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -323,7 +323,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_VENDAIMPOSTO, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -333,7 +333,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_DESCONTOCONDICIONALVINCULADO, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -341,7 +341,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_DESCONTOCUSTAS, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -349,7 +349,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_VENDADESCONTOIMPOSTO, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -359,7 +359,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_VENDASVINCULO, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -368,7 +368,7 @@ Partial Public Class ImportacaoVenda
 
                     If Me.ExtrairEPersistirDadosDaPlanilhaExcel(PLAN_VENDASFIANCAS, dto.CaminhoArquivoVenda) = False Then
 
-                        Return False
+                        Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
 
                     End If
 
@@ -384,7 +384,7 @@ Partial Public Class ImportacaoVenda
                 If _inconsistencias.Count > 0 Then
                     'retornar false
                     'para aguardar a correcao do arquivo e importar novamente
-                    Return False
+                    Return EncerrarLeituraDaPlanilha(Rst, dto.ImportarExcelSemDriver)
                 End If
 
 
@@ -440,6 +440,8 @@ Partial Public Class ImportacaoVenda
                                 If _validacoesDaVenda.ExisteNumeroDaVenda(empresa, obra, max) Then
 
                                     _inconsistencias.Add("Planilha: Vendas - A venda de número " & max & " da Empresa " & empresa.ToString & " da obra " & obra & ", já existe na base de dados. Verifique.")
+
+                                    If reservouNumeroControleParaImportacao Then ResetaNumControl(_tipoGerenciamentoNumControlSendoUsado)
 
                                     Return False
 
@@ -502,13 +504,14 @@ Partial Public Class ImportacaoVenda
                                 chavesDasVendas.Add(contador, New DTOChaveVendaAImportar(RstCrc.Fields("Empresa_Ven").Value, RstCrc.Fields("Obra_Ven").Value, RstCrc.Fields("Num_Ven").Value, max))
                                 RstCrc.MoveNext()
                             Loop
+                            RstCrc.Close()
                         End If
 
 
                     Else
 
                         ' In general numbering, the reservation starts from Num_Ven of the last
-                        ' row in date order.
+                        ' row in date order, or from the last system number when renumbering.
                         Rst.MoveLast()
 
                         ultimoVendaCadastradaNaTabelaOriginal = Rst.Fields("Num_Ven").Value
@@ -517,7 +520,7 @@ Partial Public Class ImportacaoVenda
 
                         If dto.AlterarNumeracaoDasVendas Then
 
-                            ultimoVendaCadastradaNaTabelaOriginal = ultimoVendaCadastradaNaTabelaOriginal + totalVendasValidadas
+                            ultimoVendaCadastradaNaTabelaOriginal = ultimoVendaCadastradaNoUAU + totalVendasValidadas
 
                             contador = 0
                             RstCrc.Open(String.Format("SELECT Empresa_Ven, Obra_Ven, Num_Ven FROM {0} {1} ", TabelaImportacao(PLAN_VENDAS), _ordenacaoPlanVendas), UAUADODBUtil.Cnuau, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
@@ -530,6 +533,7 @@ Partial Public Class ImportacaoVenda
                                 chavesDasVendas.Add(contador, New DTOChaveVendaAImportar(RstCrc.Fields("Empresa_Ven").Value, RstCrc.Fields("Obra_Ven").Value, RstCrc.Fields("Num_Ven").Value, max))
                                 RstCrc.MoveNext()
                             Loop
+                            RstCrc.Close()
                         End If
 
                         Try
@@ -755,6 +759,8 @@ Partial Public Class ImportacaoVenda
                         _gerVenda.VoltarStatusOriginalPersonalizacaoInterno(v)
                     Next
 
+                    If reservouNumeroControleParaImportacao Then ResetaNumControl(_tipoGerenciamentoNumControlSendoUsado)
+
                 Else
 
                     _logImportacao.Add(DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss") & " - Iniciando gravação das vendas...")
@@ -801,7 +807,7 @@ Partial Public Class ImportacaoVenda
                                 rstInserts.Fields("DataAssinatura").Value = v.Historico.DataAssinatura
                                 rstInserts.Fields("DataCessao").Value = v.DataCessaoDeDireito
 
-                                rstInserts.Save()
+                                rstInserts.Update()
 
                                 rstInserts.Close()
 
@@ -832,7 +838,7 @@ Partial Public Class ImportacaoVenda
 
                     Next
 
-                    rstInserts.Open("SELECT * FROM #INSERTSIMPORTACAO", UAUADODBUtil.Cnuau, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+                    rstInserts.Open("SELECT * FROM #INSERTSIMPORTACAO", UAUADODBUtil.Cnuau, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockReadOnly)
                     ' From here the counter counts sales imported in the second phase.
                     contador = 0
 
@@ -865,10 +871,6 @@ Partial Public Class ImportacaoVenda
                                 'Criado para corrigir os logs das Parcelas
                                 _gerenciaVenda.CorrigeLogParcelas(Short.Parse(rstInserts.Fields("Empresa").Value), rstInserts.Fields("Obra").Value, Integer.Parse(rstInserts.Fields("NUmVenda").Value))
 
-                                ' Counts only sales whose second phase committed. This count
-                                ' drives the summary at 906.
-                                contador += 1
-
                                 ' History is written only for cessions, which are rows whose
                                 ' NumNovaVenda is not -1. Each key is recorded as
                                 ' empresa-obra\numero, for example 1-A01\121. The chain walk only
@@ -893,6 +895,10 @@ Partial Public Class ImportacaoVenda
                                 End If
 
                                 transMgr.CommitTransaction()
+
+                                ' Counts only sales whose second phase committed. This count
+                                ' drives the summary at 906.
+                                contador += 1
 
                             Catch ex As Exception
 
@@ -938,9 +944,10 @@ Partial Public Class ImportacaoVenda
 
                                     Do Until RstLoop.EOF
 
-                                        ' A row matches on NumVenda. After a match the scan
+                                        ' A row matches on NumVenda, and also on company and site
+                                        ' under per company and site numbering. After a match the scan
                                         ' restarts from the first row for the next link.
-                                        If numeroVendaAntiga = RstLoop.Fields("NUmVenda").Value Then
+                                        If numeroVendaAntiga = RstLoop.Fields("NUmVenda").Value AndAlso (_tipoGerenciamentoNumControlSendoUsado <> EnumTipoGerenciamentoNumControl.PorEmpresaEObra OrElse (CShort(RstLoop.Fields("Empresa").Value) = CShort(rstInserts.Fields("Empresa").Value) AndAlso String.Compare(CStr(RstLoop.Fields("Obra").Value), CStr(rstInserts.Fields("Obra").Value), True) = 0)) Then
 
                                             _gerenciaVenda.AlterarRecebidasParaContasReceberHist(Short.Parse(rstInserts.Fields("Empresa").Value), rstInserts.Fields("Obra").Value, Integer.Parse(rstInserts.Fields("NUmVenda").Value), numeroVendaAntiga)
 
@@ -968,9 +975,13 @@ Partial Public Class ImportacaoVenda
 
                             Loop
 
+                            RstLoop.Close()
+
                         End If
 
                     End If
+
+                    rstInserts.Close()
 
                     'validar e gravar boletos no final, após a gravação das vendas
                     If _listaBoletos IsNot Nothing AndAlso _listaBoletos.Count > 0 AndAlso Not _gerBoleto.ValideBoletosComParcelasAReceberDasVendas(_listaBoletos, _listaParcelasAReceberDasVendas) Then
@@ -1051,6 +1062,12 @@ Partial Public Class ImportacaoVenda
 
         End Try
 
+    End Function
+
+    Private Function EncerrarLeituraDaPlanilha(rst As Recordset, importarExcelSemDriver As Boolean) As Boolean
+        rst.Close()
+        ApagarTabelasImportacao(importarExcelSemDriver)
+        Return False
     End Function
 
 End Class
