@@ -16,8 +16,8 @@ Public Class PixCobranca
     Implements ICobrancaPixService
     Private _servicoCobranca As ICobrancaPixService = New CobrancaPixService()
     ''' <summary>
-    ''' Nothing here ever clears this list, so each Registrar call sends every charge added since
-    ''' this object was created, including ones already registered.
+    ''' Registrar clears this list once the service returns, so each Registrar call sends only the
+    ''' charges added since the previous successful call.
     ''' </summary>
     Private _cobrancas As New List(Of DTOPixGenerico)
     ''' <summary>
@@ -38,7 +38,8 @@ Public Class PixCobranca
 
     Public Sub Registrar()
         Try
-            _resultados = RegistrarCobranca(_cobrancas)
+            _resultados = RegistrarCobranca(_cobrancas.ToList())
+            _cobrancas.Clear()
         Catch ex As Exception
             Throw
         End Try
