@@ -171,10 +171,11 @@ Public Class RegistroRecebiveis
             Dim resultadoExecucao As ResultadoExecucao = New ResultadoExecucao
             Dim servico As IRegistroRecebiveis = CriarInstanciaObjeto(Of IRegistroRecebiveis)()
             Dim retorno As String = servico.TransmitirAlteracaoParametrosParcela
-            If UCase(retorno(0)) = UCase("true") Then
+            ' This service returns a single message, empty when the transmission succeeded.
+            If String.IsNullOrEmpty(retorno) Then
                 resultadoExecucao.Sucesso = True
             End If
-            resultadoExecucao.AddMensagem(retorno(1).ToString)
+            resultadoExecucao.AddMensagem(retorno)
             Return resultadoExecucao
         Catch ex As Exception
 
