@@ -919,7 +919,7 @@ Public Class Boleto
                 _inconsistencias.Add("    - Data de geração do não foi informada.")
             End If
 
-            If Me.NumeroArquivoRemessa <= 0 Then
+            If Not Me.NumeroArquivoRemessa.HasValue OrElse Me.NumeroArquivoRemessa <= 0 Then
                 resultadoValidacao = False
                 _inconsistencias.Add("    - O número do arquivo de remessa deve ser maior que zero.")
             ElseIf Not validacoesGerais.EstaNoIntervaloInt(Me.NumeroArquivoRemessa.Value) Then
