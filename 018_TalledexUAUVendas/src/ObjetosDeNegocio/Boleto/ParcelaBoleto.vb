@@ -484,6 +484,9 @@ Namespace ObjetosDeNegocio.Boleto
                 If dadosRecebAuto.IsColumnNull(dadosRecebAuto.ColumnNames.ValDescontoCondicional_Rea) = False Then
                     Me.ValorDoDescontoCondicional = CDec(dadosRecebAuto.ValDescontoCondicional_Rea)
                 End If
+                If dadosRecebAuto.IsColumnNull(dadosRecebAuto.ColumnNames.DataLimiteDescCond_Rea) = False Then
+                    Me.DataLimiteDescontoCondic = dadosRecebAuto.DataLimiteDescCond_Rea
+                End If
                 Me.UsuarioCadastro = dadosRecebAutoConfirmado.UsrCad_Rea
                 Me.UsuarioAlteracao = dadosRecebAutoConfirmado.UsrAlt_Rea
 
