@@ -93,7 +93,7 @@ Namespace ObjetosDeNegocio.Venda
             Dim daoAnexo As New Comp.GerAnexo
             Dim anexo As New Comentario
             Dim titulo As String
-            Dim tipoDeComentario As Enumeradores.EnumeradoresVenda.TipoDeComentario = Enumeradores.EnumeradoresVenda.TipoDeComentario.ExternoPublico
+            Dim tipoDeComentario As Enumeradores.EnumeradoresVenda.TipoDeComentario = Enumeradores.EnumeradoresVenda.TipoDeComentario.Interno
             Try
                 titulo = UCase("VENDAS " & CType(NumeroDaVenda, String) & "-" & Obra)
 
