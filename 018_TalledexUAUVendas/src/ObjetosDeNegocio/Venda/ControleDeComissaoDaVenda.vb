@@ -935,7 +935,6 @@ Namespace ObjetosDeNegocio.Venda
             UsuarioAcrescimo = dadosDaComissao.UsrAcrescimo_ctrc
           End If
 
-          UsuarioAcrescimo = dadosDaComissao.UsrAcrescimo_ctrc
           If dadosDaComissao.IsColumnNull(dadosDaComissao.ColumnNames.UsrCancelou_ctrc) Then
             UsuarioCancelouComissao = String.Empty
           Else
