@@ -169,11 +169,10 @@ Namespace ObjetosDeNegocio.Venda
                 If (Not DataFianca.HasValue) Then
                     Retorno.AppendFormat(",  NULL")
                 Else
-                    ' In a custom format, "/" is replaced by the current culture's date separator,
-                    ' and the month comes first. Under a "/" culture, day 5 of month 3 is written
-                    ' as '03/05/' plus the four-digit year. The database must read this as
-                    ' month-day-year for the stored date to match.
-                    Retorno.AppendFormat(" , '{0}' ", DataFianca.Value.ToString("MM/dd/yyyy"))
+                    ' The date is written as year, month and day with no separators, using the
+                    ' invariant culture, so neither the process culture nor the database's
+                    ' day-month order changes how it is read.
+                    Retorno.AppendFormat(" , '{0}' ", DataFianca.Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture))
                 End If
 
                 ' Decimal.ToString() uses the current culture, and the default format has no group
