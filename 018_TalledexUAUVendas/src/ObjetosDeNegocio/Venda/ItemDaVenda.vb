@@ -303,7 +303,7 @@ Namespace ObjetosDeNegocio.Venda
                 ' 6 decimals before being stored, so load and save round-trip the same column.
                 sql.AppendFormat(" ,  {0} ", FormatNumber(Utilitarios.Funcoes.Converter100PercentualPara1(PercentualDoItem), 6).ToString().Replace(",", "."))
                 sql.AppendFormat(" ,  {0} ", Preco.ToString().Replace(",", "."))
-                sql.AppendFormat(" ,  {0} ", UnicoItemDimob)
+                sql.AppendFormat(" ,  {0} ", UnicoItemDimob.ToString().Replace(",", "."))
                 ' The trailing semicolon lets RetornaInsert append the received-item insert as a
                 ' separate statement.
                 sql.AppendLine(" );")
@@ -348,7 +348,7 @@ Namespace ObjetosDeNegocio.Venda
                 sql.AppendFormat(" ,  {0} ", PercentualComissao.ToString().Replace(",", "."))
                 sql.AppendFormat(" ,  {0} ", FormatNumber(Utilitarios.Funcoes.Converter100PercentualPara1(PercentualDoItem), 6).ToString().Replace(",", "."))
                 sql.AppendFormat(" ,  {0} ", Preco.ToString().Replace(",", "."))
-                sql.AppendFormat(" ,  {0} ", UnicoItemDimob)
+                sql.AppendFormat(" ,  {0} ", UnicoItemDimob.ToString().Replace(",", "."))
                 sql.AppendLine(" ); ")
 
             Catch ex As Exception
@@ -493,8 +493,8 @@ WHERE  ItensVenda.Empresa_itv   = @Empresa
 
         ''' <summary>
         ''' Reads the current row of the open result. Vendido_unid exists only in rows from
-        ''' ConsultaItensVendaPorVenda. Any error, including a Null that CShort cannot convert,
-        ''' yields a blank item, so the list still gets one entry for the row.
+        ''' ConsultaItensVendaPorVenda. A Null Vendido_unid is read as 0; any other error is passed
+        ''' on to the caller.
         ''' </summary>
         Private Function CarregarItemDaVenda(ByVal ger As Repositorio.ItensVenda) As ItemDaVenda
             Dim item As ItemDaVenda
@@ -510,17 +510,17 @@ WHERE  ItensVenda.Empresa_itv   = @Empresa
                                              .PercentualComissao = ger.PorcentComissao_itv,
                                              .PercentualDoItem = Utilitarios.Funcoes.Converter1PercentualPara100(ger.PorcentItem_itv),
                                              .Preco = ger.PrecoProc_Itv,
-                                             .VendidoUnidOrg = CShort(ger.DefaultView.Fields("Vendido_unid").Value)}
+                                             .VendidoUnidOrg = If(IsDBNull(ger.DefaultView.Fields("Vendido_unid").Value), 0S, CShort(ger.DefaultView.Fields("Vendido_unid").Value))}
 
             Catch ex As Exception
-                item = New ItemDaVenda
+                Throw
             End Try
 
             Return item
         End Function
 
         ''' <summary>
-        ''' Any error returns an empty list, the same result as a sale with no items.
+        ''' Any error is passed on to the caller.
         ''' </summary>
         Public Function RetornarListaItensVenda(ByVal empresa As Short,
                                                 ByVal obra As String,
@@ -546,7 +546,7 @@ WHERE  ItensVenda.Empresa_itv   = @Empresa
                 End If
 
             Catch ex As Exception
-                listaDeItens = New List(Of ItemDaVenda)
+                Throw
             End Try
 
             Return listaDeItens
