@@ -93,7 +93,7 @@ Namespace ObjetosDeNegocio.Venda
                 strSQL.Append("CapDescontoCusta_prc = '" & EscaparAspasSql(CapDescontoCusta) & "', ")
                 strSQL.Append("ValDescontoImposto_prc = " & ValorDescontoImposto.ToString.Replace(",", ".") & ", ")
                 strSQL.Append("TotParcGrupo_prc = " & TotalParcelasDoGrupoInformado & ", ")
-                strSQL.Append("DataCad_Prc = '" & DateTime.Now.ToShortDateString & "', ")
+                strSQL.Append("DataCad_Prc = '" & DateTime.Now.ToString("MM/dd/yyyy") & "', ")
                 strSQL.Append("DtJurosComJuros_Prc = " & CobrarJurosPrimeiroPeriodo & ", ")
 
                 If DataInicioPeriodoAluguel.HasValue Then
@@ -304,7 +304,9 @@ Namespace ObjetosDeNegocio.Venda
             Try
 
                 'Exclui dados de desconto condicional
-                DadosDescontoCondicional.Excluir(empresa, obra, numeroVenda, Me.NumeroParcela, Me.NumeroParcelaGeral, Me.TipoParcela)
+                If DadosDescontoCondicional IsNot Nothing Then
+                    DadosDescontoCondicional.Excluir(empresa, obra, numeroVenda, Me.NumeroParcela, Me.NumeroParcelaGeral, Me.TipoParcela)
+                End If
 
                 ' Only Nao is deleted from ContasReceber; any other value is deleted from
                 ' Recebidas.
