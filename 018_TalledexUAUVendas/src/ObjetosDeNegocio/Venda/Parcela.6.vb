@@ -555,6 +555,7 @@ Namespace ObjetosDeNegocio.Venda
                     End If
 
                     If Not validacaoGeral.EstaNoIntervaloDeValores(Me.ValorAcrescimo) Then
+                        valido = False
                         _inconsistencias.Add("    - O valor de acréscimo da parcela inválido, extrapolou os limites máximos e mínimos aceitos pelo sistema.")
                     End If
 
