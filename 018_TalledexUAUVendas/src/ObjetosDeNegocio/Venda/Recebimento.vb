@@ -1112,7 +1112,7 @@ Namespace ObjetosDeNegocio.Venda
                         sqlInsert.AppendFormat(" , '{0}'", TextoSql(Me.CapEntradaSaida))
                         ' Only the month and year of MesPlEntradaSaida are used; the day is always
                         ' 01.
-                        sqlInsert.AppendFormat(" , '{0}'", "01/" & Me.MesPlEntradaSaida.Value.ToString("MM/yyyy"))
+                        sqlInsert.AppendFormat(" , '{0}'", Me.MesPlEntradaSaida.Value.ToString("MM/01/yyyy"))
                         sqlInsert.AppendFormat(" , '{0}'", TextoSql(Me.NumeroDocumentoEntradaSaida))
                         sqlInsert.AppendFormat(" , 'Débito C/C' ")
                         sqlInsert.AppendFormat(" , '{0}'", TextoSql(Me.HistoricoLancamentoEntradaSaida))
@@ -1177,7 +1177,11 @@ Namespace ObjetosDeNegocio.Venda
                         sqlInsert.AppendFormat(" ,  {0} ", Me.ValorTaxaCartao.ToString.Replace(",", "."))
                     End If
                     sqlInsert.AppendFormat(" ,  {0} ", Me.Modalidade)
-                    sqlInsert.AppendFormat(" ,  {0} ", Me.TotalParcelas)
+                    If Not Me.TotalParcelas.HasValue Then
+                        sqlInsert.AppendLine("  , NULL ")
+                    Else
+                        sqlInsert.AppendFormat(" ,  {0} ", Me.TotalParcelas)
+                    End If
                     ' Nothing writes NULL; an empty string is written as ''.
                     If Me.NumeroResumoVendas Is Nothing Then
                         sqlInsert.AppendLine("  , NULL ")
@@ -1350,7 +1354,7 @@ Namespace ObjetosDeNegocio.Venda
                 If Me.Depositado.Equals(Enumeradores.EnumeradoresVenda.SimNao.Sim) Then
                     ' Range is checked first, then presence and sign. A bank code of 0 or less
                     ' counts as missing, and only a positive code is looked up.
-                    If valGe.EstaNoIntervaloSmallInt(Me.BancoDeposito) = False Then
+                    If Me.BancoDeposito.HasValue AndAlso valGe.EstaNoIntervaloSmallInt(Me.BancoDeposito.Value) = False Then
                         esta = False
                         Me._inconsistencias.Add("         - O código do banco de depósito inválido, extrapolou os limites máximos e mínimos aceitos pelo sistema.")
                     Else
@@ -1369,7 +1373,7 @@ Namespace ObjetosDeNegocio.Venda
                     If String.IsNullOrEmpty(Me.AgenciaDeposito) OrElse String.IsNullOrEmpty(Me.ContaDeposito) Then
                         esta = False
                         Me._inconsistencias.Add("         - Para recebimento depositado a agência e a conta de depósito são obrigatórios.")
-                    Else
+                    ElseIf Me.BancoDeposito.HasValue Then
                         If val.ContaCorrenteExiste(empresa, Me.BancoDeposito.Value, Me.ContaDeposito) Then
                             ' The closed-period check runs only when the deposit date is filled. A
                             ' missing date is reported separately below.
@@ -1408,10 +1412,10 @@ Namespace ObjetosDeNegocio.Venda
                         Else
                             ' The conciliation date may equal the deposit date but not be earlier,
                             ' compared by day. Only then is its period checked for closing.
-                            If val.DataReferenciaMaiorIgualQueParametro(Me.DataDeposito.Value, Me.DataConciliacao.Value, DateInterval.Day) = False Then
+                            If Me.DataDeposito.HasValue AndAlso val.DataReferenciaMaiorIgualQueParametro(Me.DataDeposito.Value, Me.DataConciliacao.Value, DateInterval.Day) = False Then
                                 esta = False
                                 Me._inconsistencias.Add("         - A data [" & Me.DataConciliacao & "] de conciliação é menor que a data de depósito [" & Me.DataDeposito & "].")
-                            Else
+                            ElseIf Me.BancoDeposito.HasValue Then
                                 r = fec.FechouCaixaContabil(Me.DataConciliacao.Value, 5, empresa, Me.DataConciliacao.Value, 0, Me.BancoDeposito.Value, Me.ContaDeposito, True)
                                 If Not r.Sucesso Then
                                     esta = False
@@ -1459,13 +1463,12 @@ Namespace ObjetosDeNegocio.Venda
                     Me._inconsistencias.Add("         - O tipo do recebimento [" & Me.Tipo & "] não é válido .")
                 End If
 
-                ' Data must have a value here or .Value throws. An unset receipt date is expected
-                ' as New DateTime(0). That value fails the comparison and gets the "required"
-                ' message instead of the "earlier than the sale" message. The receipt may fall on
-                ' the sale day itself.
-                If val.DataReferenciaMaiorIgualQueParametro(dataDaVenda, Me.Data.Value, DateInterval.Day) = False Then
+                ' An unset receipt date may be empty or New DateTime(0). Either one skips or fails
+                ' the comparison and gets the "required" message instead of the "earlier than the
+                ' sale" message. The receipt may fall on the sale day itself.
+                If Not Me.Data.HasValue OrElse val.DataReferenciaMaiorIgualQueParametro(dataDaVenda, Me.Data.Value, DateInterval.Day) = False Then
                     esta = False
-                    If Me.Data = New DateTime(0) Then
+                    If Not Me.Data.HasValue OrElse Me.Data = New DateTime(0) Then
                         Me._inconsistencias.Add("         - É obrigatório o preenchimento da data de recebimento para parcelas recebidas.")
                     Else
                         Me._inconsistencias.Add("         - A data [" & Me.Data & "] do recebimento é menor que a data da venda [" & dataDaVenda & "].")
@@ -2233,7 +2236,7 @@ Namespace ObjetosDeNegocio.Venda
         <XmlIgnore()>
         Public ReadOnly Property MeioRecebimentoSpecified() As Boolean
             Get
-                Return If(IsNothing(_MeioRecebimento), True, If(_MeioRecebimento <= 0, True, False))
+                Return If(IsNothing(_MeioRecebimento), False, If(_MeioRecebimento <= 0, False, True))
             End Get
         End Property
 
