@@ -274,13 +274,14 @@ Namespace ObjetosDeNegocio.Venda
                                       ByVal NumeroVenda As Integer) As StringBuilder
 
             Dim stbInsert As New StringBuilder
+            Dim valorParaGravar As Decimal = Me.ValorSeguro
 
             Try
 
                 If Me.TipoDoValorDoSeguro = TipoDoValorDoSeguro.Sim Then
-                    ' This overwrites ValorSeguro on the object itself. After this call the
-                    ' property holds the stored form, not the form Carregar set.
-                    Me.ValorSeguro = Converter100PercentualPara1(Me.ValorSeguro)
+                    ' The stored form is built in a local copy. After this call the
+                    ' property still holds the form Carregar set.
+                    valorParaGravar = Converter100PercentualPara1(Me.ValorSeguro)
                 End If
 
                 stbInsert.AppendLine("INSERT INTO VendasSeguro ")
@@ -308,7 +309,7 @@ Namespace ObjetosDeNegocio.Venda
                 ' Decimal.ToString follows the current culture. Swapping the comma gives a SQL
                 ' decimal literal, e.g. "12,5" becomes 12.5. The default format adds no group
                 ' separators.
-                stbInsert.AppendFormat(",  {0} ", Me.ValorSeguro.ToString.Replace(",", "."))
+                stbInsert.AppendFormat(",  {0} ", valorParaGravar.ToString.Replace(",", "."))
                 stbInsert.AppendFormat(", '{0}'", Replace(Me.UsuarioDeCadastro, "'", "''"))
                 ' DataDeCadastro must have a value here, because .Value throws when it is Nothing,
                 ' and EstaValido does not check it. The date is written month first.
