@@ -337,11 +337,12 @@ Namespace ObjetosDeNegocio.Venda
                 ' and number key as the record.
                 Me.CarregarItensDaVenda(dadosDaVenda.Empresa_vrec, dadosDaVenda.Obra_VRec, dadosDaVenda.Num_VRec)
 
+                Dim codigoClienteVenda As Integer
                 If Not dadosDaVenda.IsColumnNull(dadosDaVenda.ColumnNames.Cliente_VRec) Then
-                    Dim codigoClienteVenda As Integer = dadosDaVenda.Cliente_VRec
+                    codigoClienteVenda = dadosDaVenda.Cliente_VRec
                 End If
 
-                Me.CarregarClientesDaVenda(dadosDaVenda.Empresa_vrec, dadosDaVenda.Obra_VRec, dadosDaVenda.Num_VRec, dadosDaVenda.Cliente_VRec)
+                Me.CarregarClientesDaVenda(dadosDaVenda.Empresa_vrec, dadosDaVenda.Obra_VRec, dadosDaVenda.Num_VRec, codigoClienteVenda)
 
                 ' PossuiPlanoIndexador reflects the plans loaded here. Before this load it reports
                 ' whatever list the object already held.
