@@ -370,7 +370,7 @@ Namespace ObjetosDeNegocio.Venda
       <XmlIgnore()>
       Public ReadOnly Property TributadoPeloRetSpecified() As Boolean
          Get
-            TributadoPeloRetSpecified = Not String.IsNullOrEmpty(TributadoPeloRetSpecified)
+            TributadoPeloRetSpecified = Not String.IsNullOrEmpty(TributadoPeloRet)
          End Get
       End Property
 
@@ -397,7 +397,7 @@ Namespace ObjetosDeNegocio.Venda
       <XmlIgnore()>
       Public ReadOnly Property UtilizarDescontoUltimaParcelaSpecified() As Boolean
          Get
-            UtilizarDescontoUltimaParcelaSpecified = Not String.IsNullOrEmpty(UtilizarDescontoUltimaParcelaSpecified)
+            UtilizarDescontoUltimaParcelaSpecified = Not String.IsNullOrEmpty(UtilizarDescontoUltimaParcela)
          End Get
       End Property
 
@@ -523,7 +523,7 @@ Namespace ObjetosDeNegocio.Venda
       ''' installments that already have receipts.
       ''' </summary>
       Public Sub SetarDataDaVendaNaDataCadastroParcela()
-         If Me.DataDaVenda IsNot Nothing AndAlso Not Me.DataDaVenda = Nothing Then
+         If Me.DataDaVenda IsNot Nothing AndAlso Not Me.DataDaVenda.Value = Nothing Then
             If Me.Parcelas IsNot Nothing AndAlso Me.Parcelas.Count > 0 Then
                ' Assumes every installment has a non-null Recebimentos list, since Count is read
                ' for each one.
