@@ -364,7 +364,7 @@ Namespace ObjetosDeNegocio.Venda
                 If Not String.IsNullOrEmpty(TributacaoRET) Then
                     strSQL.AppendLine("   , 1 ")
                 Else
-                    If String.IsNullOrEmpty(TributadoPeloRet) OrElse TributadoPeloRet.Equals(SimNao.Nao) Then strSQL.AppendLine("   , 0 ")
+                    If String.IsNullOrEmpty(TributadoPeloRet) OrElse TributadoPeloRet.Equals(SimNao.Nao) Then strSQL.AppendLine("   , 0 ") Else strSQL.AppendLine("   , 1 ")
                 End If
                 If String.IsNullOrEmpty(TributacaoRET) Then
                     strSQL.AppendLine("   , NULL ")
