@@ -295,6 +295,8 @@ Namespace ObjetosDeNegocio.Venda
                 ElseIf String.IsNullOrEmpty(TributadoPeloRet) OrElse
                         TributadoPeloRet.Equals(Enumeradores.EnumeradoresVenda.SimNao.Nao) Then
                     SQLInsert.AppendLine("   , 0 ")
+                Else
+                    SQLInsert.AppendLine("   , 1 ")
                 End If
                 If String.IsNullOrEmpty(TributacaoRET) Then
                     SQLInsert.AppendLine("   , NULL ")
