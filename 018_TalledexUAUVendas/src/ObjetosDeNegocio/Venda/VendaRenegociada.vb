@@ -1695,8 +1695,8 @@ Public Class VendaRenegociada
             Return CDec(Comp.MetodosGerais.ArredN(Convert.ToDouble((valorDesconto / parcelasOriginais.Where(Function(p) p.TipoParcela <> "0" AndAlso p.TipoParcela <> "1").Select(Function(p) p.TotalRecebimentosParcela).Sum) * 100), 2))
         Catch ex As Exception
             ' This is reached when no instalment falls in the base: decimal division by zero
-            ' throws, and the approval-limit check then receives 0%.
-            Return 0.00
+            ' throws, and the approval-limit check then receives the largest possible percentage.
+            Return Decimal.MaxValue
         End Try
     End Function
 
