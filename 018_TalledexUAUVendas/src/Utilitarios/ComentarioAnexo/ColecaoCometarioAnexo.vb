@@ -16,8 +16,8 @@ Namespace Utilitarios.ComentarioAnexo
 
         ''' <summary>
         ''' Declared without a type and cast on use. It is created only by the TipoComentarioAnexo
-        ''' setter, so that property must be set before any add or read; New(tipo) assigns the field
-        ''' but does not create the collection.
+        ''' setter, so that property must be set before any add or read; New(tipo) sets it through
+        ''' that setter.
         ''' </summary>
         Private comentariosAnexo
 
@@ -57,7 +57,7 @@ Namespace Utilitarios.ComentarioAnexo
         End Sub
 
         Public Sub New(ByVal tipo As TipoComentarioAnexo)
-            _tipoComentarioAnexo = tipo
+            Me.TipoComentarioAnexo = tipo
         End Sub
 
         Public Sub AdicioneComentario(ByVal chaveVenda As String, ByVal parcela As DTOParcelaVenda)
