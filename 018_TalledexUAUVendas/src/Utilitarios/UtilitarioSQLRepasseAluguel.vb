@@ -1113,8 +1113,8 @@ Namespace Utilitarios
                         ' owners are listed.
                         querySQL &= IIf(codigoPessoa > 0, String.Format("         AND CustasProprietarioDivisao.CodPes_cpd = {0}{1}", codigoPessoa, vbNewLine), "")
 
-                        ' With incluirUnidade set, only NumPer_cpd is compared, not Prod_cpd.
-                        querySQL &= IIf(incluirUnidade, String.Format("         AND CustasProprietarioDivisao.NumPer_cpd = {0}{1}", numeroPersonalizacao, vbNewLine), "")
+                        ' With incluirUnidade set, both Prod_cpd and NumPer_cpd are compared.
+                        querySQL &= IIf(incluirUnidade, String.Format("         AND CustasProprietarioDivisao.Prod_cpd = {0}{1}         AND CustasProprietarioDivisao.NumPer_cpd = {2}{1}", codigoProduto, vbNewLine, numeroPersonalizacao), "")
 
                         If dataInicial <> "" And dataFinal <> "" Then
 
