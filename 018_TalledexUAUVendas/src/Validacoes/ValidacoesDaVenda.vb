@@ -1170,7 +1170,7 @@ Namespace Validacoes
         End Function
 
         Public Function ValidarVendaCanceladaPossuiDataCancelamento(ByVal status As Enumeradores.EnumeradoresVenda.StatusDaVenda, ByVal dataCancelamento As Date?) As Boolean
-            If status = EnumeradoresVenda.StatusDaVenda.Cancelada And dataCancelamento.Equals(Date.MinValue) Then
+            If status = EnumeradoresVenda.StatusDaVenda.Cancelada And (Not dataCancelamento.HasValue OrElse dataCancelamento.Equals(Date.MinValue)) Then
                 Return False
             Else
                 Return True
@@ -1731,6 +1731,11 @@ Namespace Validacoes
                                               numeroDaVenda & "].")
                 Else
                     Dim dataVendaVinculadaMaiorQueDataVenda As Boolean = DataReferenciaMaiorIgualQueParametro(dataDaVenda, vendaVinculada.DataDeCadastro, DateInterval.Day)
+                    If Not dataVendaVinculadaMaiorQueDataVenda Then
+                        listaDeMensagemDeErro.Add("A data de vínculo da venda vinculada não pode ser menor que a data da venda. " &
+                                                  "[Empresa " & empresa & " Obra " & obra & " Venda " &
+                                                  numeroDaVenda & "].")
+                    End If
                 End If
 
                 If listaDeMensagemDeErro.Count > 0 Then
@@ -1786,7 +1791,7 @@ Namespace Validacoes
                         ". Se houver número da próxima venda, é necessário informar a data de cancelamento.")
                 End If
 
-                If venda.Historico.NumNovaVenda.HasValue AndAlso listaDeVendas.Where(Function(v) v.Numero = venda.Historico.NumNovaVenda) _
+                If venda.Historico.NumNovaVenda.HasValue AndAlso listaDeVendas.Where(Function(v) v.Numero = venda.Historico.NumNovaVenda AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra) _
                      .Count < 1 Then
 
                     listaDeMensagemDeErro.Add(
@@ -1796,7 +1801,7 @@ Namespace Validacoes
                 End If
 
                 If venda.DataCessaoDeDireito.HasValue And listaDeVendas.Where(
-                        Function(v) v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero).Count < 1 Then
+                        Function(v) v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).Count < 1 Then
                     listaDeMensagemDeErro.Add(
                         "Para a empresa " & venda.Empresa & ", obra " & venda.Obra & ", venda " & venda.Numero &
                         ". Caso exista uma data de cessão, é obrigatório que a venda correspondente esteja registrada como a próxima venda em outra entrada da planilha.")
@@ -1810,7 +1815,7 @@ Namespace Validacoes
                 End If
 
                 If (From v In listaDeVendas
-                    Where v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero).Count > 1 Then
+                    Where v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).Count > 1 Then
                     listaDeMensagemDeErro.Add(" [Empresa " & venda.Empresa & " Obra " & venda.Obra & " Venda " & venda.Numero & "]. Não é possível uma venda possuir mais de uma cessão.")
                 End If
 
@@ -1819,7 +1824,7 @@ Namespace Validacoes
                 End If
 
                 vendaCessaoValida = (From v In listaDeVendas
-                                     Where v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero).FirstOrDefault()
+                                     Where v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).FirstOrDefault()
                 If Not vendaCessaoValida Is Nothing Then
                     If vendaCessaoValida.Itens.Count <> venda.Itens.Count Then
                         listaDeMensagemDeErro.Add(" [Empresa " & vendaCessaoValida.Empresa & " Obra " & vendaCessaoValida.Obra & " Venda " & vendaCessaoValida.Numero & "]. Os itens da Venda de cessão (Cancelada) devem ser os mesmos da venda atual")
@@ -1857,7 +1862,8 @@ Namespace Validacoes
         End Function
 
         Public Function StatusDoComentarioFoiInformado(ByVal excluido As String) As Boolean
-            Return excluido = 0 OrElse excluido = 1
+            Dim valorExcluido As Double
+            Return Double.TryParse(excluido, valorExcluido) AndAlso (valorExcluido = 0 OrElse valorExcluido = 1)
         End Function
 
         Public Function ExisteTipoDeComentario(ByVal tipoDeComentario As Enumeradores.EnumeradoresVenda.TipoDeComentario) As Boolean
