@@ -16,19 +16,19 @@ End Class
 Public Class ValidacoesGerais
 
     Public Function EstaNoIntervaloSmallInt(ByVal valor As Integer) As Boolean
-        Return valor > -32768 AndAlso valor < 32767
+        Return valor >= -32768 AndAlso valor <= 32767
     End Function
 
     Public Function EstaNoIntervaloBigInt(ByVal valor As Long) As Boolean
-        Return valor > -9223372036854775807 AndAlso valor < Long.MaxValue
+        Return valor >= Long.MinValue AndAlso valor <= Long.MaxValue
     End Function
 
     Public Function EstaNoIntervaloInt(ByVal valor As Integer) As Boolean
-        Return valor > -2147483648 AndAlso valor < Integer.MaxValue
+        Return valor >= -2147483648 AndAlso valor <= Integer.MaxValue
     End Function
 
     Public Function EstaNoIntervaloTinyInt(ByVal valor As Integer) As Boolean
-        Return valor > 0 AndAlso valor < 255
+        Return valor >= 0 AndAlso valor <= 255
     End Function
 
     Public Function EstaNoIntervaloDeValores(ByVal valor As Decimal) As Boolean
