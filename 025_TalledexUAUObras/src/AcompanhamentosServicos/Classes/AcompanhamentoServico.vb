@@ -620,11 +620,13 @@ Public Class AcompanhamentoServico
 
             If acompanhamentoDeContrato.QtdeAcomp_aec <= 0 Then
                 resultado.Mensagem = "A quantidade acompanhada deve ser maior do que zero(0)."
+                Return resultado
             End If
 
             'validar existencia do usuário
             If gerUsuarios.ConsultarUsuarioPorChave(acompanhamentoDeContrato.Usuario_aec).RowCount = 0 Then
                 resultado.Mensagem = "Usuário não cadastrado."
+                Return resultado
             End If
 
             'Bloquear Lançamentos em Contratos Com Prazos Vencidos
@@ -1225,7 +1227,7 @@ Public Class AcompanhamentoServico
                     ' The method then returns, because nothing is left to remove.
                     If acompanhamentoDeContrato.QtdeAcomp_aec < .Qtde_aec Then
                         retorno = CarregarAcompanhamentoDeContrato(.Empresa_aec, _obra, .Contrato_aec, .Item_aec, .Serv_aec, .DtInicio_aec, .DtFim_aec, _mesPl, _
-                         .Qtde_aec - acompanhamentoDeContrato.QtdeAcomp_aec, .Porc_aec, .Obs_aec, .Etapa_aec, .CodItem_aec, .Sequencia_aec, .Usuario_aec, 0, "", , .Cod_aec, False)
+                         .Qtde_aec - acompanhamentoDeContrato.QtdeAcomp_aec, .Porc_aec, .Obs_aec, .Etapa_aec, .CodItem_aec, .Sequencia_aec, _usuario, 0, "", , .Cod_aec, False)
                         If Not retorno.Sucesso Then
                             resultado.MensValidacao = retorno.Mensagem
                             Return resultado
@@ -1259,7 +1261,7 @@ Public Class AcompanhamentoServico
                         End If
                     ElseIf acompanhamentoDeContrato.QtdeAcomp_aec > .Qtde_aec Then
                         retorno = CarregarAcompanhamentoDeContrato(.Empresa_aec, _obra, .Contrato_aec, .Item_aec, .Serv_aec, .DtInicio_aec, .DtFim_aec, _mesPl, _
-                        acompanhamentoDeContrato.QtdeAcomp_aec, .Porc_aec, .Obs_aec, .Etapa_aec, .CodItem_aec, .Sequencia_aec, .Usuario_aec, 0, "", , .Cod_aec, False)
+                        acompanhamentoDeContrato.QtdeAcomp_aec, .Porc_aec, .Obs_aec, .Etapa_aec, .CodItem_aec, .Sequencia_aec, _usuario, 0, "", , .Cod_aec, False)
                         If Not retorno.Sucesso Then
                             resultado.MensValidacao = retorno.Mensagem
                             Return resultado
@@ -1538,9 +1540,9 @@ Public Class AcompanhamentoServico
             If String.IsNullOrEmpty(usuarioLogado) Then
                 resultado.Mensagem = "Usuário inválido."
             End If
-            ' The record lookup runs only after the basic fields pass. The measurement-bulletin
-            ' check runs only after the lookup passes.
-            If String.IsNullOrEmpty(resultado.Mensagem) Then
+            ' The record lookup runs only for a record code, after the basic fields pass. The
+            ' measurement-bulletin check runs only after the lookup passes.
+            If String.IsNullOrEmpty(resultado.Mensagem) AndAlso codAec > 0 Then
                 resultado.Mensagem = ValidarDadosParaExcluirItemServicoAPI(empresa, contratoServico, codAec, itemContrato, servico).Mensagem
             End If
 
