@@ -175,6 +175,7 @@ Public Class AjusteProcesso
 
             For Each itemProc As ItemAlterado In listaItensAlterados
                 
+                contador(EContador.itensProcesso) += 1
                 EventosAcoesValue.onExecutarAcao("Preenchendo os itens do processo",contador(EContador.itensProcesso),contador(EContador.QtdeRegistros))
 
                 itemProcessoPagamento = New Comp.ItensProcessoPagamento()
@@ -203,7 +204,7 @@ Public Class AjusteProcesso
                     ' remains.
                     If Math.Abs(qtdeTotalItensProc) >= 0.01 Or listaItensAlterados.Last.Equals(itemProc) Then
                         itemProcessoPagamento.Itens_proc.ValDiferenca_Item = Math.Round(qtdeTotalItensProc, 2, MidpointRounding.AwayFromZero)
-                        qtdeTotalItensProc = Math.Round(qtdeTotalItensProc, 2, MidpointRounding.AwayFromZero) - qtdeTotalItensProc
+                        qtdeTotalItensProc = qtdeTotalItensProc - Math.Round(qtdeTotalItensProc, 2, MidpointRounding.AwayFromZero)
                     End If
                 End If
 
@@ -358,6 +359,7 @@ Public Class AjusteProcesso
                     ' fits and leaves 400, and the second is capped at 400.
                     If adContCont.Total_AdCont > valorRestante Then
                         adContCont.Total_AdCont = valorRestante
+                        valorRestante = 0
                     Else
                         valorRestante = valorRestante - adContCont.Total_AdCont
                     End If
