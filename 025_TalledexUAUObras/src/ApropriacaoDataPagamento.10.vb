@@ -71,7 +71,9 @@ Partial Public Class ApropriacaoDataPagamento
                 Next
                 ' All shares of one processed item are merged before they replace its linked
                 ' entries.
-                listaItensAjustados.AddRange(UnificarInsumosPLRepetidos(listaAuxiliar, FrmtQTDE, FrmtTOTAL))
+                If listaAuxiliar.Count > 0 Then
+                    listaItensAjustados.AddRange(UnificarInsumosPLRepetidos(listaAuxiliar, FrmtQTDE, FrmtTOTAL))
+                End If
                 ' The item's own list is replaced, so the caller's objects carry the split result.
                 listaItensProc(i).listaItensVincPl.Clear()
                 listaItensProc(i).listaItensVincPl.AddRange(listaItensAjustados)
@@ -119,7 +121,7 @@ Partial Public Class ApropriacaoDataPagamento
             Dim i As Integer
             chaveUnica = "" : i = 0
 
-            listaInsVinculo.OrderBy(Function(o) o.ChavePL)
+            listaInsVinculo = listaInsVinculo.OrderBy(Function(o) o.ChavePL).ToList()
 
             listaRetorno.Add(New ItensVinculadosPl With {
                                 .CodigoInsumo = listaInsVinculo(0).CodigoInsumo,
@@ -186,7 +188,7 @@ Partial Public Class ApropriacaoDataPagamento
 
             Dim flagJaAdicionado As Boolean = False
 
-            listaDesconto.OrderBy(Function(o) o.DataProrrogacao)
+            listaDesconto = listaDesconto.OrderBy(Function(o) CDate(o.DataProrrogacao)).ToList()
 
             ' An empty discount list throws here.
             listaRetorno.Add(New ValorDesconto With {.gin = listaDesconto(0).ValorDesc, .DataVencimento = listaDesconto(0).DataProrrogacao})
@@ -196,8 +198,8 @@ Partial Public Class ApropriacaoDataPagamento
             val_Porc_ValPagamento = listaDesconto(0).ValorDesc
 
             For i = 1 To listaDesconto.Count - 1
-                ' Only the previous group is compared, so discounts of one month that are not
-                ' adjacent create a separate entry.
+                ' The list is sorted by date, so discounts of one month are adjacent and only the
+                ' previous group needs to be compared.
                 If Format(CDate(listaDesconto(i).DataProrrogacao), "MM/yyyy") <> Format(mes_Pgto, "MM/yyyy") Then
                     listaRetorno.Add(New ValorDesconto With {.gin = listaDesconto(i).ValorDesc, .DataVencimento = listaDesconto(i).DataProrrogacao})
                     mes_Pgto = CDate("01/" & Format(CDate(listaDesconto(i).DataProrrogacao), "MM/yyyy"))
