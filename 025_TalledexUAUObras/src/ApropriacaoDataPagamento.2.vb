@@ -241,7 +241,7 @@ Partial Public Class ApropriacaoDataPagamento
                 Dim itemProcSiInfo As New ItemProcSIInfo
                 Dim geradorSi As New GerSiAprov
                 Dim insumosPlan As Insumos
-                Dim grupo As Byte
+                Dim grupo As Byte = 0
                 insumosPlan = gerPlan.ConsultarInsumosPorChave(solicitacao.EmpresaPl, solicitacao.ObraPl, solicitacao.InsumoPl)
                 ' The group stays 0 when the input is not found.
                 If insumosPlan.RowCount <> 0 Then grupo = insumosPlan.G1G2_ins
@@ -437,6 +437,8 @@ Partial Public Class ApropriacaoDataPagamento
 
                 'Somar as parcelas principal e pai
                 While Not (acrescDesc.DefaultView.EOF)
+                    dataPrincipal = Nothing
+                    valorDescVinc = 0
 
                     ParcProc = gerProc.ConsultarParcelasPaiDescontoVinculado(empresa, acrescDesc.ObraFilho_Acd, acrescDesc.NumProcFilho_Acd, acrescDesc.NumParcFilho_Acd)
                     If ParcProc.RowCount > 0 Then dataPrincipal = ParcProc.DtPagParc_Proc
@@ -453,7 +455,7 @@ Partial Public Class ApropriacaoDataPagamento
                         End If
                     End If
 
-                    If IsDate(dataPrincipal) And valorDescVinc > 0 Then
+                    If dataPrincipal <> Nothing And valorDescVinc > 0 Then
                         result.Mensagem = ValidarAlteracao(empresa, obra, acrescDesc.NumProcFilho_Acd, "01/" & dataPrincipal.ToString("MM/yyyy"), "01/" & dataDescVinculado.ToString("MM/yyyy"), valorDescVinc, True, "", False).Mensagem
                     End If
                     acrescDesc.DefaultView.MoveNext()
@@ -500,7 +502,7 @@ Partial Public Class ApropriacaoDataPagamento
                         valorVincProc += Dec(contasPagasProc.ValorProc_Pag - contasPagasProc.AcrescParc_Pag + contasPagasProc.DescParc_Pag)
                         contasPagasProc.MoveNext()
                     End While
-                    Return True
+                    If contasPagasProc.RowCount = 0 Then Return True
                 End If
 
                 While Not acrescDesc.DefaultView.EOF
