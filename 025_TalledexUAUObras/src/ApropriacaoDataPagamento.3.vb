@@ -17,6 +17,8 @@ Partial Public Class ApropriacaoDataPagamento
 
         Try
 
+            _parcelasOrigem.Clear()
+            _parcelasDestino.Clear()
             For i As Int32 = 0 To parcelasOrigem.UpperBound(1)
                 ' Months are keyed as the string "01/MM/yyyy", so any two dates in the same month
                 ' give the same key. Column 0 holds the date and column 2 the value.
@@ -49,6 +51,8 @@ Partial Public Class ApropriacaoDataPagamento
 
         Try
 
+            _parcelasOrigem.Clear()
+            _parcelasDestino.Clear()
             For Each item As ParcelaOrigem In parcelasOrigem
                 _parcelasOrigem.Add(New parcela With {.mes = "01/" & DateTime.Parse(item.mes).ToString("MM/yyyy"), .valor = item.valorBruto})
             Next
@@ -99,7 +103,7 @@ Partial Public Class ApropriacaoDataPagamento
                     ' to the remaining amount. Example: March 1000 is removed; January goes from
                     ' 100 to 300 and February from 200 to 900. Transfers of 200 and 700 are
                     ' validated, and 100 stays uncovered.
-                    For Each objDestino As parcela In parcelasDestino.FindAll(Function(x) x.mes <= objOrigem.mes)
+                    For Each objDestino As parcela In parcelasDestino.FindAll(Function(x) CDate(x.mes) <= CDate(objOrigem.mes))
                         Dim valorOrigem As Double = 0, diferencaFinal As Double
                         Dim indiceOrigem As Int32 = parcelasOrigem.FindIndex(Function(x) x.mes = objDestino.mes)
                         If indiceOrigem <> -1 Then
