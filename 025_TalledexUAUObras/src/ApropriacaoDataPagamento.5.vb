@@ -464,10 +464,10 @@ Partial Public Class ApropriacaoDataPagamento
                             End If
                         Else
                             If (AdCont.Preco_AdSi + resto > item.Preco_itsi) Then
-                                vlrFinal = item.Preco_itsi
-                                resto -= item.Preco_itsi
+                                vlrFinal = item.Preco_itsi - AdCont.Preco_AdSi
+                                resto -= vlrFinal
                             Else
-                                vlrFinal += resto
+                                vlrFinal = resto
                                 resto = 0
                             End If
                         End If
