@@ -113,9 +113,9 @@ Partial Public Class ApropriacaoDataPagamento
                             ' surplus months.
                             Dim idx As Integer = listaInsumosDevemDestinarSaldo.FindIndex(Function(n) n.insumo = itemProcSi.InsumoProc_itsi)
                             If idx = -1 Then
-                                listaInsumosDevemDestinarSaldo.Add(New AjusteSI() With {.insumo = itemProcSi.InsumoProc_itsi, .valor = CDbl(diferenca)})
+                                listaInsumosDevemDestinarSaldo.Add(New AjusteSI() With {.insumo = itemProcSi.InsumoProc_itsi, .valor = CDbl(Math.Min(diferenca, CDec(rsProcMesSeguinte.DefaultView.Fields("Preco_si").Value)))})
                             Else
-                                listaInsumosDevemDestinarSaldo.Item(idx).valor += CDbl(diferenca)
+                                listaInsumosDevemDestinarSaldo.Item(idx).valor += CDbl(Math.Min(diferenca, CDec(rsProcMesSeguinte.DefaultView.Fields("Preco_si").Value)))
                             End If
 
                             ' Preco_si caps what one item can take. Example: a gap of 10.00 over
@@ -157,7 +157,7 @@ Partial Public Class ApropriacaoDataPagamento
                 ' whose items exceed their installments.
                 For i = 0 To listaInsumosDevemDestinarSaldo.Count - 1
 
-                    rsProcMesAnt.Filter = "InsumoProc_itsi = '" & listaInsumosDevemDestinarSaldo(i).insumo + " '"
+                    rsProcMesAnt.Filter = "InsumoProc_itsi = '" & Replace(listaInsumosDevemDestinarSaldo(i).insumo, "'", "''") + " '"
                     Dim saldo As Decimal = listaInsumosDevemDestinarSaldo(i).valor
 
                     ' If the insumo has no row in a surplus month, its balance is left as is.
@@ -209,6 +209,10 @@ Partial Public Class ApropriacaoDataPagamento
 
                             If rsProcMesAnt.DefaultView.RecordCount <> 0 Then
                                 rsProcMesAnt.loadDefaultView(sqlInsumo)
+                            End If
+
+                            If rsProcMesAnt.DefaultView.EOF Then
+                                Exit Do
                             End If
 
                         Loop
