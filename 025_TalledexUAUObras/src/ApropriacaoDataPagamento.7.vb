@@ -124,7 +124,7 @@ Partial Public Class ApropriacaoDataPagamento
                 itemProcSI.DefaultView.Filter = "InsumoProc_itsi = '" & rst.Fields("InsumoProc_itsi").Value & "'"
                 Dim itemProcSIInfo As ItemProcSIInfo
                 ' A positive difference means the request total is higher, so prices go down. For
-                ' example, 100.03 - 100.00 gives three one-cent steps down.
+                ' example, 100.03 - 100.00 gives three one-cent steps down on rows of quantity 1.
                 Dim diferecenTotal As Decimal = CDec(rst.Fields("TotalSI").Value) - CDec(rst.Fields("Total_Item").Value)
                 Dim adicionar As Boolean = If(diferecenTotal > 0, False, True)
                 diferecenTotal = Math.Abs(diferecenTotal)
@@ -148,7 +148,8 @@ Partial Public Class ApropriacaoDataPagamento
                         gerSIAprovada.AtualizarItemProcSI(itemProcSIInfo, itemProcSI.DefaultView.Fields("G1G2_ins").Value)
                         itemProcSIInfo = Nothing
 
-                        diferecenTotal -= 0.01
+                        Dim qtdeItem As Object = itemProcSI.DefaultView.Fields("Qtde_itsi").Value
+                        diferecenTotal -= If(IsDBNull(qtdeItem) OrElse CDec(qtdeItem) <= 0, 0.01D, 0.01D * CDec(qtdeItem))
                         ' The loop stops mid-pass once the counter is used up, so later rows keep
                         ' their price.
                         If diferecenTotal <= 0 Then Exit While
@@ -189,7 +190,7 @@ Partial Public Class ApropriacaoDataPagamento
         Try
             ' Only inputs whose request total differs from the item total are returned, and a null
             ' sum counts as zero.
-            strSql = String.Format(" SELECT Empresa_itsi, Obra_itsi, NumProc_itsi, InsumoProc_itsi, SUM(Qtde_itsi * Preco_itsi) AS TotalSI, Total_Item
+            strSql = String.Format(" SELECT Empresa_itsi, Obra_itsi, NumProc_itsi, InsumoProc_itsi, COALESCE(SUM(Qtde_itsi * Preco_itsi),0) AS TotalSI, Total_Item
                         FROM ItemProcSI WITH(NOLOCK)
                        INNER JOIN Itens_Proc WITH(NOLOCK)
                           ON Empresa_itsi    = Empresa_item
