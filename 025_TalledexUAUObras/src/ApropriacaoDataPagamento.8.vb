@@ -144,14 +144,17 @@ Partial Public Class ApropriacaoDataPagamento
                             If ItemProcSI.DefaultView.Fields("Diferenca_dif").Value <> 0 Then
 
                                 dadosProcSi = ItemProcSI.GetInfoData()
+                                ' The difference is a total, so it is spread over the row's quantity. A
+                                ' row with no quantity takes it on the price as it is.
+                                Dim qtdeSi As Decimal = If(dadosProcSi.Qtde_itsi = 0, 1D, CDec(dadosProcSi.Qtde_itsi))
 
 
                                 ' A pending remainder from the previous row takes precedence over
                                 ' the month's full difference.
                                 If CDec(diferenca) <> 0 Then
-                                    dadosProcSi.Preco_itsi -= CDec(diferenca)
+                                    dadosProcSi.Preco_itsi -= CDec(diferenca) / qtdeSi
                                 Else
-                                    dadosProcSi.Preco_itsi -= CDec(ItemProcSI.DefaultView.Fields("Diferenca_dif").Value)
+                                    dadosProcSi.Preco_itsi -= CDec(ItemProcSI.DefaultView.Fields("Diferenca_dif").Value) / qtdeSi
                                 End If
 
                                 ' A price is never set below zero; the excess is carried to the
@@ -159,7 +162,7 @@ Partial Public Class ApropriacaoDataPagamento
                                 ' of 3.00, that price becomes 0 and 2.00 is carried. If the next
                                 ' price is 10.00, it becomes 8.00 and the carry ends.
                                 If dadosProcSi.Preco_itsi < 0 Then
-                                    diferenca = CDec(Math.Abs(dadosProcSi.Preco_itsi))
+                                    diferenca = CDec(Math.Abs(dadosProcSi.Preco_itsi)) * qtdeSi
                                     dadosProcSi.Preco_itsi = 0
                                 Else
                                     diferenca = 0
@@ -290,6 +293,8 @@ Partial Public Class ApropriacaoDataPagamento
 
                 Dim siProc As ItemProcSIInfo
 
+                mesAtual = ""
+
                 ' Processes that do not allocate by payment date skip the query but still reach
                 ' the percentage update below.
                 If ApropriacaoPorDtPagamento(codEmpresa, proc.Obra_Proc, proc.Num_Proc, False) Then
@@ -370,9 +375,11 @@ Partial Public Class ApropriacaoDataPagamento
                                 If ItemProcSI.DefaultView.Fields("Diferenca_dif").Value <> 0 Then
 
                                     dadosProcSi = ItemProcSI.GetInfoData()
-                                    ' The whole month difference is subtracted from a single row.
-                                    ' The result can be negative, because there is no clamp here.
-                                    dadosProcSi.Preco_itsi -= Decimal.Parse(ItemProcSI.DefaultView.Fields("Diferenca_dif").Value)
+                                    ' The whole month difference is subtracted from a single row,
+                                    ' spread over its quantity (a row with no quantity takes it on the
+                                    ' price as it is). The result can be negative, because there is no
+                                    ' clamp here.
+                                    dadosProcSi.Preco_itsi -= Decimal.Parse(ItemProcSI.DefaultView.Fields("Diferenca_dif").Value) / If(dadosProcSi.Qtde_itsi = 0, 1D, CDec(dadosProcSi.Qtde_itsi))
 
                                     listaSi.Add(dadosProcSi)
                                 End If
