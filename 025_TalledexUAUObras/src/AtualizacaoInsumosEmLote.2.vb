@@ -97,7 +97,7 @@ Partial Public Class AtualizacaoInsumosEmLote
             dt = New DataTable
 
             For i As Integer = 0 To rsDados.Fields.Count - 1
-                columnIndex = _camposDosInsumos.FindIndex(Function(c) rsDados.Fields(i).Name.Contains(c.NomeOriginal))
+                columnIndex = _camposDosInsumos.FindIndex(Function(c) rsDados.Fields(i).Name.IndexOf(c.NomeOriginal, StringComparison.OrdinalIgnoreCase) >= 0)
 
                 If columnIndex <> -1 Then
                     dt.Columns.Add(_camposDosInsumos(columnIndex).NomeNormalizado)
