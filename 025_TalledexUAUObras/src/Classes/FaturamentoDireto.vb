@@ -824,6 +824,7 @@ Namespace Classes
             ' Starts as an empty recordset and is filled only when comServicoVinculado is True.
             ' The loop reads it only under the same flag.
             Dim recordSetVinculos As New UAUADODB.Recordset
+            Dim totalVinculos As Integer = 0
             Dim itemReqCot As ItensRequisicaoDetail
             Dim result As New List(Of ItensRequisicaoDetail)
             Dim dicRelatorio As New Dictionary(Of String, Object)
@@ -836,6 +837,7 @@ Namespace Classes
                 If comServicoVinculado Then
                     'VINCULOS REQUISIÇÃO
                     recordSetVinculos = DadosVinculosItensRequisicao(empresa, obra, requisicao, tipoServico)
+                    totalVinculos = recordSetVinculos.RecordCount
                 End If
 
                 Do Until recordSetItensReqCompra.EOF
@@ -882,7 +884,7 @@ Namespace Classes
                     'IPI
                     'Preço sem IPI
                     If tipoServico = False Then
-                        itemReqCot.PrecoSemIPI = Format(recordSetItensReqCompra.Fields("precoSemIPI").Value & "", Comp.MetodosGerais.Dbl(recordSetItensReqCompra.Fields("CasaDecPreco_Ped").Value & ""))
+                        itemReqCot.PrecoSemIPI = FormatNumber(recordSetItensReqCompra.Fields("precoSemIPI").Value & "", Comp.MetodosGerais.Dbl(recordSetItensReqCompra.Fields("CasaDecPreco_Ped").Value & ""))
                     End If
 
                     'IPI %
@@ -988,7 +990,7 @@ Namespace Classes
 
                     'INCLUSÃO DE VINCULOS NO ITEM
                     'VINCULOS
-                    If comServicoVinculado AndAlso recordSetVinculos.RecordCount > 0 Then
+                    If comServicoVinculado AndAlso totalVinculos > 0 Then
                         ' Narrows the shared link recordset to this line by company, obra, code,
                         ' order number and line number. Quotes in obra and code are doubled. Each
                         ' new filter replaces the previous one, so one recordset serves every
