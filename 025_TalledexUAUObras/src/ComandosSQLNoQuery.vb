@@ -103,9 +103,9 @@ Public Class ComandosSQLNoQuery
                     Dim listItems = comando.Split(";").Where(Function(c) Not String.IsNullOrEmpty(c) And c <> vbCrLf).ToList()
 
                     If executarPrompt Then
-                        ' Here i counts batches, while the total passed is the number of
-                        ' statements in the current batch.
-                        _EventosAcoesValue.onExecutarAcao(String.Format("Executando comandos de atualização em {0} ({1})", nomeAtualizacao, i.ToString), i, listItems.Count)
+                        ' Here i counts batches, and the total passed is the number of
+                        ' batches.
+                        _EventosAcoesValue.onExecutarAcao(String.Format("Executando comandos de atualização em {0} ({1})", nomeAtualizacao, i.ToString), i, _listaComando.Count)
                     End If
 
                     For Each item In listItems
