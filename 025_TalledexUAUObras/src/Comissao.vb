@@ -58,7 +58,7 @@ Public Class Comissao
         Try
             ' Groups by every descriptive field except CodVendedor and ValorBase, so matching
             ' taxes from different sellers and invoices merge into one row. Example: two entries
-            ' of 150.00 at rate 1.5 give one row of 300.00 at rate 3.0.
+            ' of 150.00 at rate 1.5 give one row of 300.00 at rate 1.5.
             listaImpostosAgrupado.AddRange(_listaImpostosGeral.GroupBy(
                 Function(imposto) New With {
                     Key imposto.CodigoDesconto,
@@ -111,7 +111,7 @@ Public Class Comissao
                          chave.DescObraFiscal, chave.TipoVencimento,
                          .impostoGroup = g,
                          .valorImposto = g.Sum(Function(imposto) imposto.ValorImposto),
-                         .TaxaImposto = g.Sum(Function(imposto) imposto.TaxaImposto)}) _
+                         .TaxaImposto = g.First().TaxaImposto}) _
                    .Select(
                          Function(imposto) New UAU.Fiscal.DescontoImpostoCodigoServicoFiscal With {
                              .CodigoDesconto = imposto.CodigoDesconto,
