@@ -81,6 +81,7 @@ Namespace CurvaABCmod.Classes
 
             ' Loading runs last so that NumABC, EmpresaOrcABC and ObraOrcABC, which the load
             ' reads, already hold the passed values.
+            ListaItensCurvaABCModeloValue = New List(Of ItemCurvaABCModelo)
             If getListaItensCurvaABCPar = True Then getListaItensCurvaABC()
 
         End Sub
@@ -177,9 +178,8 @@ Namespace CurvaABCmod.Classes
         Public ReadOnly Property itensCurvaABCModelo As ItemCurvaABCModelo()
             Get
 
-                ' The parameterized constructor leaves the list Nothing when it does not load
-                ' items, so this guard creates an empty one. ListaItensCurvaABCModelo itself still
-                ' returns Nothing until this runs.
+                ' Both constructors create the list, so this guard only creates an empty one if
+                ' the list is ever Nothing.
                 If IsNothing(ListaItensCurvaABCModeloValue) Then
                     ListaItensCurvaABCModeloValue = New List(Of ItemCurvaABCModelo)
                 End If
