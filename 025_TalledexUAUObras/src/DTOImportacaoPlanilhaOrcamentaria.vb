@@ -4,9 +4,9 @@ Imports System.Runtime.InteropServices
 Public Class DTOImportacaoPlanilhaOrcamentaria
 
     ''' <summary>
-    ''' Non-nullable backing field: LinhaExcel never reads as Nothing and returns 0 until it is set.
+    ''' Nullable backing field: LinhaExcel reads as Nothing until it is set.
     ''' </summary>
-    Private _LinhaExcel As Integer
+    Private _LinhaExcel As Integer?
 
     ''' <summary>
     ''' The nullable types keep an unset value (Nothing) apart from a real zero.
@@ -62,9 +62,8 @@ Public Class DTOImportacaoPlanilhaOrcamentaria
             Return _LinhaExcel
         End Get
         Set(value As Integer?)
-            ' Assigning Nothing throws InvalidOperationException, because .Value is read without
-            ' checking HasValue.
-            _LinhaExcel = value.Value
+            ' Assigning Nothing stores Nothing, so an unset line stays apart from a real zero.
+            _LinhaExcel = value
         End Set
     End Property
 
