@@ -164,8 +164,9 @@ Partial Public Class ExportacaoOrcamento
         Try
 
             'Buscar as ligaçoes da composição em questão com as composições filhos.
-            listaCiOrca = (From ins In _listCInsOrcaExportacao.FindAll(Function(cio) cio.CInsOrca.Comp_cio = infoPlanilha.Serv_pla _
-                                                                           AndAlso cio.CInsOrca.Ins_cio = Insumo)
+            ' Only the nested rows (no sheet item) are taken, so a child listed again under a sheet
+            ' that uses the same composition as its service is not exported twice.
+            listaCiOrca = (From ins In _listCInsOrcaExportacao.FindAll(Function(cio) cio.CInsOrca.Comp_cio = Insumo AndAlso cio.item = "")
                            Select New CInsOrcaExportacao With {
                            .CInsOrca = New CInsOrcaInfo With {
                    .Comp_cio = ins.CInsOrca.Comp_cio,
