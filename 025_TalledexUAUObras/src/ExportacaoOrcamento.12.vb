@@ -229,7 +229,7 @@ Partial Public Class ExportacaoOrcamento
                     infoPlanilha.Dini_pla = DateAdd("m", 0, DateSerial(Year(_infoObras.Dtini_obr), Month(_infoObras.Dtini_obr), 1))
                 End If
 
-                If IsDate(_infoObras.Dtfim_obr) And IsDate(infoPlanilha.Dfim_pla) Then
+                If IsDate(_infoObras.Dtfim_obr) And IsDate(infoPlanilha.Dfim_pla) And infoPlanilha.Dfim_pla <> Date.MinValue Then
                     If _infoObras.Dtfim_obr < infoPlanilha.Dfim_pla Then
                         ' DateSerial with day 0 gives the last day of the previous month, so month
                         ' + 1 yields the last day of the project's end month. For an end of
@@ -237,7 +237,8 @@ Partial Public Class ExportacaoOrcamento
                         ' rolls over to 31 December.
                         infoPlanilha.Dfim_pla = DateAdd("m", 0, DateSerial(Year(_infoObras.Dtfim_obr), Month(_infoObras.Dtfim_obr) + 1, 0))
                     End If
-                ElseIf IsDate(_infoObras.Dtini_obr) And Not IsDate(infoPlanilha.Dini_pla) Then
+                ElseIf IsDate(_infoObras.Dtfim_obr) And infoPlanilha.Dfim_pla = Date.MinValue Then
+                    ' A sheet row with no end date holds Date.MinValue, which IsDate still accepts.
                     infoPlanilha.Dfim_pla = DateAdd("m", 0, DateSerial(Year(_infoObras.Dtfim_obr), Month(_infoObras.Dtfim_obr) + 1, 0))
                 End If
 
