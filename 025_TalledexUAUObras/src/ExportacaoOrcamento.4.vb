@@ -108,6 +108,8 @@ Partial Public Class ExportacaoOrcamento
                 _itensPlanejados = QtdRegistro / 10
 
                 'Loop principal de planilhas;
+                _ContadorServ = 0
+                conta = 1
 
                 For Each infoPlanilha In listPlanServSincronizacao
                     _ContadorServ += 1
