@@ -188,7 +188,9 @@ Partial Public Class ExportacaoOrcamento
             listaInsumoPL.RemoveAll(Function(itemIns)
                                         Return itemIns.Insumo <> "" AndAlso
                                                planPreSincronizacao.Any(
-                                                   Function(itemPL) itemPL.Insumo <> "" AndAlso
+                                                   Function(itemPL) itemPL.Insumo = itemIns.Insumo AndAlso
+                                                                    itemPL.Item = itemIns.Item AndAlso
+                                                                    itemPL.Servico = itemIns.Servico AndAlso
                                                                     MetodosGerais.Round(itemPL.QtdeOriginal,
                                                                                         6) =
                                                                     MetodosGerais.Round(itemPL.Qtde, 6) AndAlso
