@@ -27,17 +27,6 @@ Partial Public Class ExportacaoOrcamento
             ' The rows are kept here because pt is replaced by a new instance for the update.
             Dim dt As DataTable = pt.GetDataTable("")
 
-            pt = New PlanTotal
-            Dim rowCount As Integer
-            ' rowCount receives the number of rows the update changed.
-            pt.ExecuteSql(MontarUpdateSincronizacaoOrcamentoComPlanTotal(empresa, obra, orcamento, produto, contrato),
-                          Nothing, UAUADODB.CommandTypeEnum.adCmdText, rowCount)
-
-            If rowCount = 0 Then
-                result.Sucesso = True
-                Return result
-            End If
-
             Dim gerPermissoes As New GerPermissoes
 
             ' The rule checked is update rights on "OBPLNOBR" for the current user, company
@@ -49,6 +38,17 @@ Partial Public Class ExportacaoOrcamento
             ' On refusal, Sucesso stays False and the message carries the validation text.
             If Not podeSincronizar.TemPermissao Then
                 result.Mensagem = podeSincronizar.MensValidacao.ToString
+                Return result
+            End If
+
+            pt = New PlanTotal
+            Dim rowCount As Integer
+            ' rowCount receives the number of rows the update changed.
+            pt.ExecuteSql(MontarUpdateSincronizacaoOrcamentoComPlanTotal(empresa, obra, orcamento, produto, contrato),
+                          Nothing, UAUADODB.CommandTypeEnum.adCmdText, rowCount)
+
+            If rowCount = 0 Then
+                result.Sucesso = True
                 Return result
             End If
 
@@ -235,8 +235,8 @@ Partial Public Class ExportacaoOrcamento
         Try
 
             Dim plans = From plan In dt.AsEnumerable()
-                                        Where plan("Coef_cins") <> plan("Coef_cio") OrElse
-                                              plan("Preco_cins") <> plan("Preco_cio") OrElse
+                                        Where If(IsDBNull(plan("Coef_cins")), 0, plan("Coef_cins")) <> If(IsDBNull(plan("Coef_cio")), 0, plan("Coef_cio")) OrElse
+                                              If(IsDBNull(plan("Preco_cins")), 0, plan("Preco_cins")) <> If(IsDBNull(plan("Preco_cio")), 0, plan("Preco_cio")) OrElse
                                               plan("Qtde_plm") <> plan("qdade_pls")
 
             ' The _cio columns supply the new values and the _cins columns the originals.
