@@ -289,7 +289,7 @@ Partial Public Class GerAdiantamentoContrato
 						                                                         SELECT SUM(TotalVinc) AS SumTotalVinc
 						                                                         FROM (
 							                                                         SELECT (
-									                                                         SELECT (ValorParc_Proc + AcrescParc_Proc - descParc_Proc)
+									                                                         SELECT SUM(ValorParc_Proc + AcrescParc_Proc - descParc_Proc)
 									                                                         FROM Parc_Proc
 									                                                         WHERE Empresa_proc = Empresa_PrVinc
 										                                                         AND Obra_Proc = Obra_PrVinc
