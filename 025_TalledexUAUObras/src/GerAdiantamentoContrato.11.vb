@@ -133,7 +133,7 @@ Partial Public Class GerAdiantamentoContrato
 
                     'Valor disponível
                     If vinculoAdSem <= 0 Then
-                        recAdComp.MoveFirst()
+                        Exit While
                     End If
                     saldo = Dbl(recAdComp.Fields("Saldo").Value)
 
@@ -150,6 +150,7 @@ Partial Public Class GerAdiantamentoContrato
                         If recAdComp.EOF Then
                             Exit While
                         End If
+                        Continue While
                     End If
 
                     'zera o saldo temporário a apropriar
@@ -449,11 +450,12 @@ Partial Public Class GerAdiantamentoContrato
             ' linking loop used.
             If blnVincPorItem Then
 
-                ' Compares real AdContSiMed totals with the grouped temporary totals, but only
-                ' for rows whose NumProc_AdSi is numProcPai itself, not its children. The CTE
+                ' Compares real AdContSiMed totals with the grouped temporary totals, for
+                ' rows whose NumProc_AdSi is numProcPai or one of its children. The CTE
                 ' groups the whole temporary table without a ProcessoPai filter. Because of
                 ' the inner joins, a key that has no real link rows produces no row and is not
                 ' reported. Dif is real minus expected.
+                processos = String.Join(",", gerSiAprov.BuscarProcessoPaiEFilhos(empresa, obra, numProcPai).Split(","c))
                 consulta.AppendLine(String.Format("WITH AdContSiMedTemp AS (
                                   SELECT 
                                       Empresa_AdSiMed, 
@@ -496,7 +498,7 @@ Partial Public Class GerAdiantamentoContrato
 	                                       AND Obras.cod_obr = Contratos.Obra_cont
                                        INNER JOIN AdContSi
 	                                        ON AdContSiMed.NumAdContSi_AdSiMed = AdContSi.Num_AdSi
-                                       WHERE AdContSi.NumProc_AdSi = {0}
+                                       WHERE AdContSi.NumProc_AdSi IN ({0})
                                        GROUP BY AdContSiMed.Empresa_AdSiMed
 	                                       ,AdContSiMed.Obra_AdSiMed
 	                                       ,AdContSiMed.Contrato_AdSiMed
@@ -508,7 +510,7 @@ Partial Public Class GerAdiantamentoContrato
 	                                       ,Contratos.Objeto_cont
 	                                 ) AS Tab
                                  WHERE Tab.Dif <> 0",
-                                      numProcPai))
+                                      processos))
             Else
 
                 ' The per-measurement check covers the parent and child processes, the same
