@@ -335,7 +335,8 @@ Partial Public Class GerAdiantamentoContrato
                               FROM AdContSi  WITH(NOLOCK)
                              WHERE Empresa_AdSi = {empresa}
                                AND Obra_AdSi = '{Replace(obra, "'", "''")}'
-                               AND NumProc_AdSi = {processo} "
+                               AND NumProc_AdSi = {processo}
+                             GROUP BY InsumoProc_AdSi, Item_AdSi, Prod_AdSi, Contrato_AdSi, Comp_AdSi, InsumoPL_AdSi, PLMes_AdSi "
 
             ' The service-item total for the process is loaded into the returned AdContSi.
             adsi.loadDefaultView(sql)
