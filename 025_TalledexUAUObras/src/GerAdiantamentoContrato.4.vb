@@ -77,6 +77,9 @@ Partial Public Class GerAdiantamentoContrato
                 ' A repeat call always returns Sucesso False. The message comes from the process,
                 ' or from processoPai when the process shows no divergence.
                 result.Sucesso = False
+                If iniciouTransacao Then
+                    transMgr.RollbackTransaction()
+                End If
                 Return result
             Else
                 ' The key is added before any work is done. A second call for the same company,
@@ -521,6 +524,7 @@ Partial Public Class GerAdiantamentoContrato
             ' An advance with planning links but no AdContSi rows means the links are broken, so
             ' the operation is refused.
             If ValidarAdiantSemAdContSi(empresa, obra, processo) Then
+                result.Sucesso = False
                 result.Mensagem = "Adiantamento sem vínculo com o planejamento. Por favor, entrar em contato com o Suporte UAU!"
                 Return result
             End If
