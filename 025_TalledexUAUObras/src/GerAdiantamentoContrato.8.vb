@@ -288,7 +288,7 @@ Partial Public Class GerAdiantamentoContrato
 
                 sCampos = " " &
               "  SELECT Tabela.*, CASE WHEN ValorCalc > SaldoSiItem THEN SaldoSiItem ELSE ValorCalc END AS Valor, SUM(CASE WHEN ValorCalc > SaldoSiItem THEN SaldoSiItem ELSE ValorCalc END) OVER () AS ValorTotal " &
-                    "FROM( SELECT Ins_contpl, DescInsPl_Des, Unid_ins, CAST( ValorProcesso * (ISNULL((SaldoSiItem) / SUM(SaldoSiItem) OVER(), 0)) AS NUMERIC(18, 6)) AS ValorCalc, Serv_contpl, DescCompPl_Des, " & vbCrLf &
+                    "FROM( SELECT Ins_contpl, DescInsPl_Des, Unid_ins, CAST( ValorProcesso * (ISNULL((SaldoSiItem) / NULLIF(SUM(SaldoSiItem) OVER(), 0), 0)) AS NUMERIC(18, 6)) AS ValorCalc, Serv_contpl, DescCompPl_Des, " & vbCrLf &
             "        Item_contpl, Contrato_contpl, Produto_contpl, ISNULL(Item_ItSi, 0) Item_ItSi, Serv_itens, Descr_itens, Unid_itens,  " & vbCrLf &
             "        Mes, CAST(SaldoSiItem AS NUMERIC(18, 2)) AS SaldoSiItem, ValorVincSiItem, ValorAprovSiItem, " &
             "        (SELECT Cod_ins + ' ' + Descr_Ins FROM InsumosGeral WHERE cod_ins = INSUMOPROC " &
@@ -407,6 +407,7 @@ Partial Public Class GerAdiantamentoContrato
 "            WHERE  Empresa_ContPL = " & empresa & vbCrLf &
 "    AND CodCont_ContPL = " & contrato & vbCrLf &
 "    AND NumProc_des = " & processo & vbCrLf &
+"    AND Obra_des = '" & Replace(obra, "'", "''") & "' " & vbCrLf &
 "    GROUP BY Ins_contpl,Descr_ins,Unid_itens,Serv_contpl,Descr_plt,Item_contpl,Contrato_contpl,Produto_contpl,ItensContSi.Item_ItSi,Serv_itens,Descr_itens,Unid_ins,PLMes_des, ItemProc_Des, Total_itsi, ValorVinc_ContPL, ValorAprov_ContPL, TotalAprovSiItem, Valor_aprov " & vbCrLf &
 "      ) AS Resultado " & vbCrLf &
 String.Format("   WHERE SaldoSiItem {0} 0 ", If(considerarSaldoZerado, ">=", ">")) & vbCrLf & "GROUP BY Ins_contpl, DescInsPl_Des, Unid_itens, Serv_contpl, DescCompPl_Des, Item_contpl,  " & vbCrLf &
