@@ -43,6 +43,8 @@ Partial Public Class GerAdiantamentoContrato
         Dim regraSaldoSI, saldoVinculado As Double
         Dim totalSaldoVinculado As Double
         Dim valorVincNaSI As Double
+        'Quanto cada adiantamento já teve vinculado pelos itens anteriores desta chamada
+        Dim consumidoPorAdiantamento As New Dictionary(Of String, Double)
 
         Try
             ' listaAd is ByRef, so a list created here is returned to the caller. A list passed in
@@ -64,6 +66,11 @@ Partial Public Class GerAdiantamentoContrato
                 recSaldoVincAd.MoveNext()
             End While
 
+            If Dec(saldoTotal) = 0 Then
+                resExecucao.Mensagem = "Os itens da medição não possuem saldo para suportar o valor solicitado"
+                Return resExecucao
+            End If
+
             'Retorna o recordset para a primeira posição e consulta os adiantamentos com saldo da OBRA
             recSaldoVincAd.MoveFirst()
             ' The SIs are loaded once, using the Obra of the first measured item, for all items.
@@ -80,14 +87,29 @@ Partial Public Class GerAdiantamentoContrato
                 'Agora a gente multiplica o Valor total do Adiamento pela regraSaldoSI e Guarda
                 'o valor em saldoVinculado
                 saldoVinculado = Math.Round(Dec(valorAd) * Dec(regraSaldoSI), 2, MidpointRounding.AwayFromZero)
-                ' valorVincNaSI counts what this item already took from the current SI. It
-                ' restarts at 0 for each item because setting the Filter moves the cursor back to
-                ' the first SI of that advance.
+                ' valorVincNaSI counts what was already taken from the current SI. Setting the
+                ' Filter moves the cursor back to the first SI of that advance, so the SIs already
+                ' used by earlier items of the same advance are skipped below.
                 valorVincNaSI = 0
 
                 'Em seguida a gente vai fazendo o vinculo de cada SI que vai compor o Adiantamento
                 'Colocando-se o Filtro no RecordSet
                 recSIsDoAdiantamento.Filter = "Num_AdContProc = " & recSaldoVincAd.Fields("NumAd_AdSi").Value
+
+                Dim chaveAd As String = CStr(recSaldoVincAd.Fields("NumAd_AdSi").Value)
+                Dim consumidoAntes As Double = 0
+                consumidoPorAdiantamento.TryGetValue(chaveAd, consumidoAntes)
+                Dim totalAntesDoItem As Double = totalSaldoVinculado
+                Dim jaConsumido As Double = consumidoAntes
+                Do While Dec(jaConsumido) > 0 AndAlso Not recSIsDoAdiantamento.EOF
+                    If Dec(recSIsDoAdiantamento.Fields("ValorSaldo_adCont").Value) <= Dec(jaConsumido) Then
+                        jaConsumido = Dec(jaConsumido) - Dec(recSIsDoAdiantamento.Fields("ValorSaldo_adCont").Value)
+                        recSIsDoAdiantamento.MoveNext()
+                    Else
+                        valorVincNaSI = jaConsumido
+                        jaConsumido = 0
+                    End If
+                Loop
 
                 'Esse laço ja faz a distribuição entre as SIs do Adiantamento e já faz o vinculo
                 While Dec(saldoVinculado) > 0
@@ -175,6 +197,8 @@ Partial Public Class GerAdiantamentoContrato
                     saldoVinculado = 0
                 End While
 
+                consumidoPorAdiantamento(chaveAd) = Dec(consumidoAntes) + (Dec(totalSaldoVinculado) - Dec(totalAntesDoItem))
+
                 recSaldoVincAd.MoveNext()
             Loop
 
@@ -217,6 +241,11 @@ Partial Public Class GerAdiantamentoContrato
             Dim vincMedicaoSI As Double
 
             Do While (Dec(valorAd) > 0)
+                If recSaldoVincAd.EOF Then
+                    'Quando os itens da medição não têm saldo o bastante
+                    resExecucao.Mensagem = String.Format("Os itens da medição não possuem saldo suficiente. Valor que falta: {0}", CStr(Format(valorAd, "###,##0.00")))
+                    Return resExecucao
+                End If
                 'Fazer o vinculo
                 If Dec(valorAd) > Dec(recSaldoVincAd.Fields("Saldo").Value) Then
                     vincMedicaoSI = Dec(recSaldoVincAd.Fields("Saldo").Value)
