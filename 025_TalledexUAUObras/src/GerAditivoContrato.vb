@@ -1793,8 +1793,8 @@ Public Class GerAditivoContrato
                     "       AND NumAditivo_ItensAd = {3}" & vbNewLine &
                     "       AND tmp.ItemContrato IS NULL" & vbNewLine &
                     "       AND ItemCont_ItensAd IS NOT NULL" & vbNewLine &
-                    "       AND CAST(Qtde_Est AS NUMERIC(18,{4})) <> CAST(Qtde_eo AS NUMERIC(18,{5})) " & vbNewLine &
-                    "              OR (CAST(Qtde_AdEst AS NUMERIC(18,{6})) <> CAST(Qtde_Est AS NUMERIC(18,{7})))" & vbNewLine &
+                    "       AND (CAST(Qtde_Est AS NUMERIC(18,{4})) <> CAST(Qtde_eo AS NUMERIC(18,{5})) " & vbNewLine &
+                    "              OR (CAST(Qtde_AdEst AS NUMERIC(18,{6})) <> CAST(Qtde_Est AS NUMERIC(18,{7}))))" & vbNewLine &
                     ") AS TabOrcamento" & vbNewLine &
                     "    ON TabOrcamento.Empresa_AdEst = AditivoEstruturaContrato.Empresa_AdEst" & vbNewLine &
                     "       AND TabOrcamento.Contrato_AdEst = AditivoEstruturaContrato.Contrato_AdEst" & vbNewLine &
