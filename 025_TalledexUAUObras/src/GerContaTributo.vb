@@ -117,6 +117,10 @@ Public Class GerContaTributo
                 resultado = ExcluiParcelaContaTributo(Info.TipoCt_ctp, Info.NumCt_ctp, Info.AnoExercicio_ctp, itemRepoParcela.Parcela_ctp)
 
                 If resultado.Sucesso = True Then
+                    If ConsultaParcelasContaTributo(Info.TipoCt_ctp, Info.NumCt_ctp, Info.AnoExercicio_ctp).RowCount > 0 Then
+                        resultado.Sucesso = False
+                        Return resultado
+                    End If
                     ' The recursive call's own result is discarded. The caller gets the deletion
                     ' result.
                     GravarParcelasContaTributo(Info)
@@ -686,7 +690,7 @@ Public Class GerContaTributo
             ' Instalments are removed before the account row, so no instalment is left without its
             ' account. -1 selects every year.
             ExcluiParcelaContaTributo(info.Tipo_ct, info.Num_ct, -1)
-            ApagaContaTributo(info.Tipo_ct, info.Num_ct)
+            retorno = ApagaContaTributo(info.Tipo_ct, info.Num_ct)
 
             Return retorno
         Catch ex As Exception
