@@ -106,9 +106,9 @@ Partial Public Class GerContratosCOM
                         If rsContratosPE.Fields("G1G2_ContPl").Value = 1 Then
                             ' For G1G2 1 the quantity of pending SI is summed, otherwise the
                             ' price. Either way, rows planned in the closing month are left out.
-                            totais = " SUM(CASE WHEN PlMes_si <> '" & Format(mesFechamento, "MM/DD/YYYY") & "' THEN Qdade_si ELSE 0 END) as TotalSiForaMes "
+                            totais = " SUM(CASE WHEN PlMes_si <> " & Comp.MetodosGerais.FormatarDataBD(CDate(mesFechamento)) & " THEN Qdade_si ELSE 0 END) as TotalSiForaMes "
                         Else
-                            totais = " SUM(CASE WHEN PlMes_si <> '" & Format(mesFechamento, "MM/DD/YYYY") & "' THEN Preco_si ELSE 0 END) as TotalSiForaMes "
+                            totais = " SUM(CASE WHEN PlMes_si <> " & Comp.MetodosGerais.FormatarDataBD(CDate(mesFechamento)) & " THEN Preco_si ELSE 0 END) as TotalSiForaMes "
                         End If
 
                         'Monta o where 
