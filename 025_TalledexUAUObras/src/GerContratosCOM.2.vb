@@ -186,6 +186,7 @@ Partial Public Class GerContratosCOM
                 ' msg holds the service of the current item for the error message. It is set
                 ' only when the item is found.
                 Do While rs.EOF = False
+                    msg = ""
                     If validaTemps Then
                         ' The temp table is filtered by item only.
                         query = "SELECT serv_tmp FROM #itenscontmnt " &
@@ -412,6 +413,12 @@ Partial Public Class GerContratosCOM
 
 
             End If 'Fim da validação para verificação de novo montante gasto com o vínculo ao contrato
+        End If
+
+        If validaTodasSis And msgQtdeNaMemorando <> "" Then
+            validacao.Sucesso = False
+            validacao.Mensagem = msgQtdeNaMemorando
+            Return validacao
         End If
 
         validacao.Sucesso = True
