@@ -64,11 +64,11 @@ Partial Public Class GerContratosCOM
                                            AND ics.contrato_itsi = itens.contrato_itsi
                                            AND ics.item_itsi = itens.item_itsi
                                            AND ics.obra_itsi = itens.obra_itsi
-                                           AND ics.ins_itsi = ins_itsi
-                                           AND ics.serv_itsi = serv_itsi
-                                           AND ics.itempl_itsi = itempl_itsi
-                                           AND ics.produto_itsi = produto_itsi
-                                           AND ics.contratopl_itsi = contratopl_itsi
+                                           AND ics.ins_itsi = itens.ins_itsi
+                                           AND ics.serv_itsi = itens.serv_itsi
+                                           AND ics.itempl_itsi = itens.itempl_itsi
+                                           AND ics.produto_itsi = itens.produto_itsi
+                                           AND ics.contratopl_itsi = itens.contratopl_itsi
                                 )         AS TABVINC"
 
 			If blnTabelaTemporaria Then
@@ -112,7 +112,7 @@ Partial Public Class GerContratosCOM
 					' Whole contract from ContratoPL. The balance is the stored linked value minus
 					' the stored approved value. TotalVinculado sums every ContratoPL row of the
 					' same company and contract.
-					strSelect = "SELECT Contrato_contpl, Produto_ContPl, Serv_ContPl, Ins_ContPl, Item_ContPl, ValorVinc_ContPl, ISNULL(ValorAprov_ContPl, 0) ValorAprov_ContPl, (ValorVinc_ContPl - ValorAprov_ContPl) AS Saldo, " &
+					strSelect = "SELECT Contrato_contpl, Produto_ContPl, Serv_ContPl, Ins_ContPl, Item_ContPl, ValorVinc_ContPl, ISNULL(ValorAprov_ContPl, 0) ValorAprov_ContPl, (ValorVinc_ContPl - ISNULL(ValorAprov_ContPl, 0)) AS Saldo, " &
 	"(     SELECT SUM(CPL.ValorVinc_ContPl) FROM ContratoPL AS CPL     WHERE CPL.Empresa_contpl = ContratoPL.Empresa_contpl        " &
 										"AND CPL.CodCont_contpl = ContratoPL.CodCont_contpl ) AS TotalVinculado " &
 	"FROM ContratoPl " &
