@@ -133,7 +133,20 @@ Partial Public Class GerContratosCOM
             ' The paid total is built with the same filters as the balance query below.
             ' medicao is passed as 0. It is then subtracted inside the SQL text, so both
             ' figures always describe the same set of items.
-            Dim valorTotalPagoAdContEPagamentos As Double = RetornaValorPagoTotalItemContrato(empresa, obra, contrato, codigoItemContrato, InsPl, compPl, produtoPL, contratoPL, itemPL, 0, validarAdContSiMed, numItemCont)
+            Dim valorTotalPagoAdContEPagamentos As Double
+            If itensContSelecionados <> "" AndAlso numItemCont = 0 Then
+                Dim somaPago As Decimal = 0
+                Dim itensSomados As New List(Of String)
+                For Each itemSel As String In MontarListaItensContrato(itensContSelecionados).Split(","c)
+                    If itemSel <> "" AndAlso Not itensSomados.Contains(itemSel) Then
+                        itensSomados.Add(itemSel)
+                        somaPago += Dec(RetornaValorPagoTotalItemContrato(empresa, obra, contrato, codigoItemContrato, InsPl, compPl, produtoPL, contratoPL, itemPL, 0, validarAdContSiMed, CInt(itemSel)))
+                    End If
+                Next
+                valorTotalPagoAdContEPagamentos = Convert.ToDouble(somaPago)
+            Else
+                valorTotalPagoAdContEPagamentos = RetornaValorPagoTotalItemContrato(empresa, obra, contrato, codigoItemContrato, InsPl, compPl, produtoPL, contratoPL, itemPL, 0, validarAdContSiMed, numItemCont)
+            End If
 
             ' The balance is SUM(Porc_itsi * ValorVinc_ContPl) minus the paid total,
             ' subtracted once from the whole sum and not per row. It can be negative, because
