@@ -90,24 +90,25 @@ Partial Public Class GerContratosCOM
                             AND AdContSi.NumContrato_AdSi = ic.Contrato_itens
                             AND AdContSi.ItemCont_AdSi = ic.Item_itens) AS AdiantSI
                         OUTER APPLY (SELECT 
-	                        COALESCE(SUM(im.total_item - im.Desc_Item + im.Reaj_item) - COALESCE(acsmed.TOTAL,0) ,0) valorAprovadoItem
+	                        SUM(COALESCE(med.valorMedido - COALESCE(acsmed.TOTAL,0) ,0)) valorAprovadoItem
+                        FROM (SELECT im.CodMed_Item, SUM(im.total_item - im.Desc_Item + im.Reaj_item) valorMedido
                         FROM ItensMedicao im	 
                         INNER JOIN Medicoes m
 	                        ON m.Empresa_med = im.Empresa_Item
 	                        AND m.Contrato_med = im.Contrato_Item
 	                        AND m.Cod_med = im.CodMed_Item
-	                    OUTER APPLY(
-                                SELECT SUM(acsm.Valor_AdSiMed) TOTAL FROM AdContSiMed acsm
-	                            WHERE acsm.Empresa_AdSiMed = im.Empresa_Item
-	                            AND acsm.Contrato_AdSiMed = im.Contrato_Item
-	                            AND acsm.CodMed_AdSiMed = im.CodMed_Item
-	                            AND acsm.ItemContrato_AdSiMed = im.ItensCont_Item
-                                ) acsmed
                         WHERE m.status_med = 1
 	                        AND im.Empresa_Item = ic.Empresa_itens
 	                        AND im.Contrato_Item = ic.Contrato_itens
 	                        AND im.ItensCont_Item = ic.Item_itens
-                                    GROUP BY im.Empresa_Item, im.Contrato_Item, im.ItensCont_Item, im.Ins_Item, acsmed.TOTAL) SomenteAprovadas
+                                    GROUP BY im.CodMed_Item) med
+	                    OUTER APPLY(
+                                SELECT SUM(acsm.Valor_AdSiMed) TOTAL FROM AdContSiMed acsm
+	                            WHERE acsm.Empresa_AdSiMed = ic.Empresa_itens
+	                            AND acsm.Contrato_AdSiMed = ic.Contrato_itens
+	                            AND acsm.CodMed_AdSiMed = med.CodMed_Item
+	                            AND acsm.ItemContrato_AdSiMed = ic.Item_itens
+                                ) acsmed) SomenteAprovadas
                         OUTER APPLY (SELECT
 	                        CAST(ABS(CAST(Qtde_itens AS numeric(18, 4)) - COALESCE(SUM(CASE
 		                        WHEN AcompExecContrato.Status_aec = 2 THEN CAST(Qtde_aec AS numeric(18, 4))
@@ -183,6 +184,8 @@ Partial Public Class GerContratosCOM
             ' selected only for contracts that have items.
             contratos = dadosItensAprovadosPagos.Select(Function(x) x.Contrato).Distinct.ToList
             listaVinculos = Me.SelecionarVinculos(ENUM_ORIGEM.API, empresa, contratos)
+            ' Read before any filter: RecordCount counts only the rows of the current filter.
+            Dim totalVinculos As Integer = listaVinculos.RecordCount
 
             ' Rows are grouped by Situacao and CasaDecPreco as well as contract. Rows of one
             ' contract that differ in either value produce separate ContratoDetail entries.
@@ -245,7 +248,7 @@ Partial Public Class GerContratosCOM
 
                     novoItem.Vinculos = New List(Of VinculosItemContDetail)
                     ' The filter is skipped when no links exist for any of the contracts.
-                    If listaVinculos.RecordCount > 0 Then
+                    If totalVinculos > 0 Then
                         ' Each assignment replaces the previous item's filter and positions
                         ' the recordset on the first matching record. Without it, every item
                         ' would read links of other items.
