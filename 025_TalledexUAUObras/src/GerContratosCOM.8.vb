@@ -99,8 +99,8 @@ Partial Public Class GerContratosCOM
 			                                        WHERE AdContSi.Empresa_AdSi = ic.Empresa_itens
 			                                        AND AdContSi.NumContrato_AdSi = ic.Contrato_itens
 			                                        AND AdContSi.ItemCont_AdSi = ic.Item_itens) AS AdiantSI
-                                    OUTER APPLY (SELECT 
-				                                    COALESCE(SUM(im.total_item - im.Desc_Item + im.Reaj_item) - COALESCE(acsmed.TOTAL,0) ,0) valorAprovadoItem
+                                    OUTER APPLY (SELECT SUM(porMedicao.valorMedicao) valorAprovadoItem FROM (SELECT 
+				                                    COALESCE(SUM(im.total_item - im.Desc_Item + im.Reaj_item) - COALESCE(acsmed.TOTAL,0) ,0) valorMedicao
 			                                    FROM ItensMedicao im					 
 			                                    INNER JOIN Medicoes m
 				                                    ON m.Empresa_med = im.Empresa_Item
@@ -117,7 +117,7 @@ Partial Public Class GerContratosCOM
 				                                    AND im.Empresa_Item = ic.Empresa_itens
 				                                    AND im.Contrato_Item = ic.Contrato_itens
 				                                    AND im.ItensCont_Item = ic.Item_itens
-                                                GROUP BY im.Empresa_Item, im.Contrato_Item, im.ItensCont_Item, im.Ins_Item, acsmed.TOTAL) SomenteAprovadas
+                                                GROUP BY im.CodMed_Item, acsmed.TOTAL) porMedicao) SomenteAprovadas
                                     OUTER APPLY (SELECT
 				                                    CAST(ABS(CAST(Qtde_itens AS numeric(18, 4)) - COALESCE(SUM(CASE
 					                                    WHEN AcompExecContrato.Status_aec = 2 THEN CAST(Qtde_aec AS numeric(18, 4))
