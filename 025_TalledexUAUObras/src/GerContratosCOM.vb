@@ -203,11 +203,11 @@ Partial Public Class GerContratosCOM
                         Else
                             SQL.AppendLine("    AND #itenscontsi.item_itsi IN (" & ListaItensSQL(item) & ")")
                         End If
-                    Else
+                    ElseIf Not String.IsNullOrWhiteSpace(item) Then
                         SQL.AppendLine("    AND #itenscontsi.item_itsi IN (" & ListaItensSQL(item) & ")")
                     End If
                 Case ENUM_ORIGEM.ManutencaoContrato
-                    SQL.AppendLine("    AND #itenscontsi.item_itsi IN (" & ListaItensSQL(item) & ")")
+                    If Not String.IsNullOrWhiteSpace(item) Then SQL.AppendLine("    AND #itenscontsi.item_itsi IN (" & ListaItensSQL(item) & ")")
                 Case ENUM_ORIGEM.API
                     ' API always filters by company. Contracts are filtered only when the list has
                     ' entries; otherwise every contract of the company is returned.
