@@ -294,7 +294,7 @@ Partial Public Class GerContratosCOM
                             "   AND CodAec_AcPl = " & codigoAcomp & " " & _
                             "AND Servico_AcPl = Serv_icep " & _
                             "AND Item_AcPl = Item_icep " & _
-                            "   AND Prod_AcPl = Prod_icp " & _
+                            "   AND Prod_AcPl = Prod_icep " & _
                             "AND ContratoPl_AcPl = Contrato_icep " & _
                             "AND SequenciaPl_AcPl = SequenciaPl_icep)"
             End If
@@ -342,6 +342,7 @@ Partial Public Class GerContratosCOM
                 "  ) " &
                 "               AS PlanilhaPai " &
                 " Where PlanilhaFilha.Item_pla > PlanilhaPai.Item_pla" &
+                "        AND PlanilhaFilha.Item_pla = p1.Item_pla" &
                 "        AND PlanilhaFilha.Empresa_pla = p1.Empresa_pla" &
                 "        AND PlanilhaFilha.Obra_pla = p1.Obra_pla" &
                 "        AND PlanilhaFilha.NumOrca_pla = p1.NumOrca_pla" &
