@@ -260,7 +260,7 @@ Partial Public Class GerControleFisicoOrcamento
             Dim insumoValidarLFF As New DTOInsumosValidarLFF With {.CodigoInsumo = codigoInsumo,
                                                                    .DescricaoInsumo = descricaoInsumo}
 
-            If String.IsNullOrEmpty(codigoInsumo.Trim) = False AndAlso listaInsumosParaValidarLFF.FindIndex(Function(insumo) insumo.CodigoInsumo = codigoInsumo) < 0 Then
+            If String.IsNullOrEmpty(codigoInsumo.Trim) = False AndAlso listaInsumosDescParaValidarLFF.FindIndex(Function(insumo) insumo.CodigoInsumo = codigoInsumo) < 0 Then
 
                 ' Insumos added here are validated later by
                 ' ValidarInsumosDescListaFisicoFinanceiro.
