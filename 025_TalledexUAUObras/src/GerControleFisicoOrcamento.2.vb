@@ -130,7 +130,9 @@ Partial Public Class GerControleFisicoOrcamento
                     End If
                 End If
 
-                resultado = InserirListaItensControleFisico(objControleFisico.Num_cfo, _listaItensControleFisicoOrcamento)
+                If resultado.Sucesso Then
+                    resultado = InserirListaItensControleFisico(objControleFisico.Num_cfo, _listaItensControleFisicoOrcamento)
+                End If
 
             End If
 
@@ -400,9 +402,11 @@ Partial Public Class GerControleFisicoOrcamento
 
                 resultado = AlterarControleFisico(objControleFisico)
 
-                Dim listaItens As List(Of ItensControleFisicoOrcamentoInfo) = ObterItensControleFisicoAtualizadosPorCurvaABC(numCurvaAbc, objControleFisico.Num_cfo, UsrLogin)
+                If resultado.Sucesso Then
+                    Dim listaItens As List(Of ItensControleFisicoOrcamentoInfo) = ObterItensControleFisicoAtualizadosPorCurvaABC(numCurvaAbc, objControleFisico.Num_cfo, UsrLogin)
 
-                resultado = InserirListaItensControleFisico(objControleFisico.Num_cfo, listaItens)
+                    resultado = InserirListaItensControleFisico(objControleFisico.Num_cfo, listaItens)
+                End If
 
             End If
 
@@ -433,7 +437,7 @@ Partial Public Class GerControleFisicoOrcamento
     					INNER JOIN InsumosGeral ig ON ic.CodIns_icfo = ig.Cod_ins
                                     INNER JOIN obras o ON o.Empresa_obr = ca.EmpresaOrc_abc
                                     AND o.cod_obr = ca.ObraOrc_abc 
-    					INNER JOIN ItensCurvaABC ica ON ica.NumAbc_iabc = ca.Num_abc AND ica.Num_iabc = ic.NumIabc_icfo
+    					LEFT JOIN ItensCurvaABC ica ON ica.NumAbc_iabc = ca.Num_abc AND ica.Num_iabc = ic.NumIabc_icfo
     					LEFT JOIN CInsOrca cio ON ca.EmpresaOrc_abc = cio.Empresa_cio 
                                     AND ca.ObraOrc_abc = cio.Obra_cio 
                                     AND ca.CodOrc_abc = cio.NumOrca_cio	
