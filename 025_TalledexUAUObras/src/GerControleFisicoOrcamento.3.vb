@@ -55,7 +55,7 @@ Partial Public Class GerControleFisicoOrcamento
             contadorItens = 0
             If itensControleFisico.RowCount > 0 Then
                 itensControleFisicoAtualizadoVinculo = ConsultarVinculoItensControleFisicoPorControleFisico(identificadorControleFisico, numCurvaAbc)
-                divisorItens = CInt(qtdeItensRegs = itensControleFisicoAtualizadoVinculo.RowCount)
+                qtdeItensRegs = itensControleFisicoAtualizadoVinculo.RowCount
                 qtdePercUpdate = qtdeItensRegs / 10
                 While Not itensControleFisico.DefaultView.EOF
                     If Not (IsDBNull(itensControleFisico.NumIabc_icfo) Or itensControleFisico.NumIabc_icfo = 0) Then
