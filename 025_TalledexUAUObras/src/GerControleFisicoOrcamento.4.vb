@@ -121,6 +121,7 @@ Partial Public Class GerControleFisicoOrcamento
                     .AppendLine("    AND GrupoInsumo.Comp_cio IN (")
                     .AppendLine("                                    Select PlanOrc.Serv_pla FROM Planilha PlanOrc")
                     .AppendLine("                                         WHERE PlanOrc.Empresa_pla = CurvaABC.EmpresaOrc_abc")
+                    .AppendLine("                                               And PlanOrc.Obra_pla = CurvaABC.ObraOrc_abc")
                     .AppendLine("                                               And PlanOrc.NumOrca_pla = CurvaABC.CodOrc_abc")
                     .AppendLine("                                               And PlanOrc.Serv_pla <> '-1'")
                     .AppendLine(String.Format("                                              And PlanOrc.CodCateg_Pla IN ({0})", MontarListaFiltro(filtro)))
