@@ -100,7 +100,7 @@ Partial Public Class GerControleFisicoOrcamento
                     result.Sucesso = True
 
                     repCurvaABC.Filter = ""
-                    repCurvaABC.Filter = ("CodigoInsumo_iabc = '" & itemconsumo.CodInsumoIabc & "'")
+                    repCurvaABC.Filter = ("CodigoInsumo_iabc = '" & (itemconsumo.CodInsumoIabc & "").Replace("'", "''") & "'")
 
                     If Not repCurvaABC.DefaultView.EOF Then
 
