@@ -183,7 +183,7 @@ Partial Public Class GerControleFisicoOrcamento
 
                 ' The query is deferred and runs again for Count and for each First. Only the
                 ' first match is used.
-                consumoitemABC = From item In listaConsumoItemABC Where item.InsumoABC = itemICF.CodInsumoIcf
+                consumoitemABC = From item In listaConsumoItemABC Where item.InsumoABC = itemICF.CodInsumoIabc
 
                 If Not IsNothing(consumoitemABC) AndAlso Not consumoitemABC.Count = 0 Then
 
