@@ -31,7 +31,7 @@ Partial Public Class GerControleFisicoOrcamento
             ' matches, NumIabc keeps whatever value the caller set.
             If Not insumoCompra.CodInsumoABC.Trim = String.Empty Then
                 repCurvaABC.Filter = ""
-                repCurvaABC.Filter = "CodigoInsumo_iabc = '" & insumoCompra.CodInsumoABC & "'"
+                repCurvaABC.Filter = "CodigoInsumo_iabc = '" & Replace(insumoCompra.CodInsumoABC, "'", "''") & "'"
                 If Not repCurvaABC.DefaultView.EOF Then
                     If Not IsDBNull(repCurvaABC.GetColumn("Num_iabc")) Then
                         insumoCompra.NumIabc = CInt(repCurvaABC.GetColumn("Num_iabc"))
@@ -153,7 +153,7 @@ Partial Public Class GerControleFisicoOrcamento
             ' The per-insumo conversion is tried before the generic unit-pair conversion. In each
             ' table only the first matching row's factor is used. Example: value 10 with factor
             ' 0.333 gives 3.33 with qtdeCasaDec 2, but only 3 with the default of 0 places.
-            If _listaConvUnid.Count <> 0 Then
+            If _listaConvUnidEspec IsNot Nothing AndAlso _listaConvUnidEspec.Count <> 0 Then
                 _listaConvEspec = (From lista In _listaConvUnidEspec
                                           Where lista.CodIns_cue = insumo _
                                             And lista.UnidOrigem_cue = unInsCompra _
@@ -274,7 +274,7 @@ Partial Public Class GerControleFisicoOrcamento
                 If repItensControleFisico.RowCount > 0 Then
 
                     repItensControleFisico.Filter = ""
-                    repItensControleFisico.Filter = "CodIns_icfo = '" & codInsIcf & "'"
+                    repItensControleFisico.Filter = "CodIns_icfo = '" & Replace(codInsIcf, "'", "''") & "'"
                     If Not repItensControleFisico.DefaultView.EOF Then
                         strRet = True
                     End If
@@ -308,7 +308,7 @@ Partial Public Class GerControleFisicoOrcamento
                 If repItensControleFisico.RowCount > 0 Then
 
                     repItensControleFisico.Filter = ""
-                    repItensControleFisico.Filter = "CodIns_icfo = '" & codInsIcf & "'"
+                    repItensControleFisico.Filter = "CodIns_icfo = '" & Replace(codInsIcf, "'", "''") & "'"
                     If Not repItensControleFisico.DefaultView.EOF Then
                         ' A null link counts as 0. Example: an unlinked item checked with numIabc
                         ' 0 gives False, and with numIabc 5 gives True. A code that is not in the
