@@ -350,6 +350,10 @@ Partial Public Class GerControleFisicoOrcamento
             resultado.Sucesso = True
             Return resultado
         Catch ex As Exception
+            Try
+                ExcluirTabTempAuxItensControleFisico()
+            Catch
+            End Try
             resultado.AddMensagem("Falha ao inserir a controle fisico!" & vbCrLf & ex.Message)
             resultado.Sucesso = False
             Return resultado
