@@ -1109,7 +1109,7 @@ Public Class GerControleStatusPlanejamento
                                         AND pi1.CodIns_pi = ci.Ins_cins
 			                            {0} AND ISNULL(pi1.AtInat_pi, 0) = {1}
 			                            GROUP BY ci.Item_cins, ci.Comp_cins, ci.Ins_cins
-			                        FOR XML PATH('')), 1, 2, '') AS Chave", condicaoWhere, If(acaoInat <> 0, 0, 1)))
+			                        FOR XML PATH('')), 1, 1, '') AS Chave", condicaoWhere, If(acaoInat <> 0, 0, 1)))
             rCompIns.loadDefaultView(sql.ToString)
             ' An empty Chave means every row in scope already has the target status. Returning
             ' here leaves PlanInsumo, the comment log and every step the callers run after a True
@@ -1170,7 +1170,7 @@ Public Class GerControleStatusPlanejamento
                                         AND pi1.CodIns_pi = ci.Ins_cins
 			                            {0} AND ISNULL(pi1.AtInat_pi, 0) = {1}
 			                            GROUP BY ci.Item_cins, ci.Comp_cins, ci.Ins_cins
-			                        FOR XML PATH('')), 1, 2, '') AS Chave", condicaoWhere, If(acaoInat <> 0, 0, 1)))
+			                        FOR XML PATH('')), 1, 1, '') AS Chave", condicaoWhere, If(acaoInat <> 0, 0, 1)))
             rCompIns.loadDefaultView(sql.ToString)
 
             If (rCompIns.RowCount <> 0) AndAlso Not String.IsNullOrEmpty(rCompIns.GetColumn("Chave") & "") Then
