@@ -87,7 +87,7 @@ Public Class GerCurvaABC
                         itensCurvaABC.Filter = String.Empty
                         ' The filter selects the archived items of this material, and only the
                         ' first matching row is read.
-                        itensCurvaABC.Filter = "CodigoInsumo_iabc = '" & curvaABCPorInsumo(i, Enumeradores.EnumCurvaABCPorInsumo.Insumo) & "'"
+                        itensCurvaABC.Filter = "CodigoInsumo_iabc = '" & Replace(curvaABCPorInsumo(i, Enumeradores.EnumCurvaABCPorInsumo.Insumo), "'", "''") & "'"
                         If Not itensCurvaABC.DefaultView.EOF Then
                             If Not IsDBNull(itensCurvaABC.QuantidadeVinculada_iabc) Then
                                 curvaABCPorInsumo(i, Enumeradores.EnumCurvaABCPorInsumo.QtdeVinculada) = itensCurvaABC.QuantidadeVinculada_iabc
@@ -171,9 +171,8 @@ Public Class GerCurvaABC
                         .DescGestao_abc = descGestao
                     End If
 
-                    ' empresa and numOrcamento narrow to Short on this call as well, so values
-                    ' above 32767 throw OverflowException.
-                    .NumGestao_abc = RetornarProximoNumGestao(empresa, codObra, numOrcamento)
+                    ' empresa and numOrcamento are passed as Integer on this call.
+                    .NumGestao_abc = ObterProximoNumGestao(empresa, codObra, numOrcamento)
 
                 End With
 
@@ -192,6 +191,10 @@ Public Class GerCurvaABC
     End Function
 
     Public Function RetornarProximoNumGestao(empresa As Short, obra As String, numOrc As Short) As Integer
+        Return ObterProximoNumGestao(empresa, obra, numOrc)
+    End Function
+
+    Private Function ObterProximoNumGestao(empresa As Integer, obra As String, numOrc As Integer) As Integer
         Dim qb As New System.Text.StringBuilder
         Dim CurvaABC As New CurvaABC
         Dim numGestao As Integer = 0
