@@ -654,6 +654,8 @@ Public Class GerDepreciacaoPatrimonio
             tx.Rollback()
 
             Throw
+        Finally
+            CNdados.Close()
         End Try
 
     End Sub
@@ -785,6 +787,7 @@ Public Class GerDepreciacaoPatrimonio
                         Else
                             dias = ultimoDiaDoMes - Microsoft.VisualBasic.Day(dataInicioDoMes)
                         End If
+                        If dias < 0 Then dias = 0
 
                         valorDepreciarPorTaxa = CDbl(Format(dias * taxa.ValorDepreciacaoDiaria, frmtTotal))
 
