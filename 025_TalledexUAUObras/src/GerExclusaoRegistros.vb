@@ -58,6 +58,8 @@ Public Class GerExclusaoRegistros
                 cmd.ExecuteSql($"DELETE FROM comandosAlterFK WHERE tabelaRaiz = '{Replace(nomeTabelaEx, "'", "''")}' ")
             End If
 
+            ListaDeComandos.Clear()
+            tabelas.Clear()
             GerarComando(nomeTabelaEx, nomeTabelaEx)
 
             For Each item In ListaDeComandos
@@ -268,7 +270,7 @@ Public Class GerExclusaoRegistros
 
 
                 Try
-                    resultadoExecucao = ValidarExclusaoFK(rsComando)
+                    resultadoExecucao.AddResultado(ValidarExclusaoFK(rsComando))
 
                     Try
                         If IsDBNull(cmd.LoadSqlRecordset($"SELECT OBJECT_ID('dbo.{rsComando.Fields("fkname").Value}') AS FkIdentificador").Fields("FkIdentificador").Value) Then
@@ -279,7 +281,7 @@ Public Class GerExclusaoRegistros
 
                     Catch ex As Exception
                         Try
-                            resultadoExecucao = ValidarExclusaoFK(rsComando)
+                            resultadoExecucao.AddResultado(ValidarExclusaoFK(rsComando))
                         Catch ex2 As Exception
                             resultadoExecucao.Sucesso = False
                             resultadoExecucao.AddMensagem(ex2.Message)
@@ -354,7 +356,12 @@ Public Class GerExclusaoRegistros
                         cmd.ExecuteSql(rsComando.Fields("COMANDO").Value.ToString.Split(";")(1).Replace("ON DELETE CASCADE", ""))
 
                     Catch ex2 As Exception
-                        cmd.ExecuteSql(rsComando.Fields("COMANDO").Value.ToString.Split(";")(1).Replace("ON DELETE CASCADE", "").Replace("ADD", "WITH NOCHECK ADD"))
+                        Try
+                            cmd.ExecuteSql(rsComando.Fields("COMANDO").Value.ToString.Split(";")(1).Replace("ON DELETE CASCADE", "").Replace("ADD", "WITH NOCHECK ADD"))
+                        Catch ex3 As Exception
+                            resultadoExecucao.Sucesso = False
+                            resultadoExecucao.AddMensagem(ex3.Message)
+                        End Try
                     End Try
 
                 End Try
@@ -436,7 +443,7 @@ Public Class GerExclusaoRegistros
                 pkColumn = pkColumn.Substring(0, pkColumn.Length - 1)
 
                 cmd.ExecuteSql($"ALTER TABLE {fkTable} DROP CONSTRAINT ""{rs.Fields("nameFK").Value}""")
-                cmd.ExecuteSql($"ALTER TABLE {fkTable} ADD CONSTRAINT {Replace(rs.Fields("nameFK").Value, "._", "_")} FOREIGN KEY ({fkColumn}) REFERENCES {rs.Fields("nameTAB").Value} ({pkColumn})")
+                cmd.ExecuteSql($"ALTER TABLE {fkTable} ADD CONSTRAINT {Replace(Replace(rs.Fields("nameFK").Value, "._", "_"), ".", "_")} FOREIGN KEY ({fkColumn}) REFERENCES {rs.Fields("nameTAB").Value} ({pkColumn})")
 
                 rs.MoveNext()
             Loop
