@@ -25,6 +25,7 @@ Partial Public Class GerFechamentoMes
                 If saidas.GetColumn("G1G2_ins") = 2 Then
                     precoUnit = Talledex.UAU.Comp.MetodosGerais.Round(saidas.GetColumn("Preco_sisai"), 2, MidpointRounding.AwayFromZero)
                     pluValor = pluValor + (CDec(saidas.GetColumn("Preco_sisai")) - precoUnit)
+                    pluNum = saidas.GetColumn("NumProc_sisai") & "-" & saidas.GetColumn("InsumoProc_sisai")
                     saidas.MoveNext()
                     If saidas.DefaultView.EOF Then
                         precoUnit = Talledex.UAU.Comp.MetodosGerais.Round(precoUnit + pluValor, 2, MidpointRounding.AwayFromZero)
