@@ -236,10 +236,10 @@ Partial Public Class GerFechamentoMes
                     valorDifAcumulado = 0
                 Else
                     valorNaoAplic = valDofAplic
-                    ' Collects Round(value, 2) minus the raw value for each value row of the same
-                    ' process and insumo. The sum is added to the group's last row before that row
-                    ' is rounded, and then reset. Earlier rows of the group are only rounded.
-                    valorDifAcumulado = valorDifAcumulado + Dec(Math.Round(valDofAplic, 2) - valDofAplic)
+                    ' Collects the raw value minus Round(value, 2) for each value row of the same
+                    ' process and insumo. The sum is added to the group's rounded last row, which is
+                    ' rounded again, and then reset. Earlier rows of the group are only rounded.
+                    valorDifAcumulado = valorDifAcumulado + Dec(valDofAplic - Math.Round(valDofAplic, 2))
                     diferenca = 1
 
                     ' Looks one row ahead to learn whether the current row is the last of its
@@ -248,12 +248,12 @@ Partial Public Class GerFechamentoMes
                     itensNaoAcompanhados.MoveNext()
 
                     If itensNaoAcompanhados.EOF Then
-                        valorNaoAplic = Math.Round(Dec(valorNaoAplic + valorDifAcumulado), 2)
+                        valorNaoAplic = Math.Round(Dec(Math.Round(valorNaoAplic, 2) + valorDifAcumulado), 2)
                         valorDifAcumulado = 0
                     Else
                         If itensNaoAcompanhados.Fields("NumProc_itsi").Value & "-" & itensNaoAcompanhados.Fields("InsumoProc_itsi").Value <> proximo Then
 
-                            valorNaoAplic = Math.Round(Dec(valorNaoAplic + valorDifAcumulado), 2)
+                            valorNaoAplic = Math.Round(Dec(Math.Round(valorNaoAplic, 2) + valorDifAcumulado), 2)
                             valorDifAcumulado = 0
 
                         Else
