@@ -86,7 +86,7 @@ Partial Public Class GerFechamentoMes
             Dim repAcServico = New AcServico()
             Dim sbSql As New StringBuilder
 
-            ' The inner join keeps only progress rows that have a temporary-stock row with the
+            ' The EXISTS test keeps only progress rows that have a temporary-stock row with the
             ' same product, contract, service and month. Quantities are then summed per product,
             ' contract, service and item.
             sbSql.Append(String.Format(“DECLARE @EmpresaPar SMALLINT;
@@ -98,10 +98,10 @@ Partial Public Class GerFechamentoMes
                                 SELECT Prod_acs as produto_ac, Contrato_acs as contrato_ac,
                                 Serv_acs as servico_ac, Item_acs as item_ac, SUM(Qtde_acs) as qtde_ac
                                 FROM AcServico
-                                    	INNER JOIN EstoqueTemp ON EstoqueTemp.Empresa_tmp = AcServico.Empresa_acs AND EstoqueTemp.Obra_tmp = AcServico.Obra_acs 
+                                WHERE EXISTS (SELECT 1 FROM EstoqueTemp WHERE EstoqueTemp.Empresa_tmp = AcServico.Empresa_acs AND EstoqueTemp.Obra_tmp = AcServico.Obra_acs 
                                             AND EstoqueTemp.Prod_tmp = AcServico.Prod_acs   AND EstoqueTemp.Contrato_tmp = AcServico.Contrato_acs 
-                                            AND EstoqueTemp.Comp_tmp = AcServico.Serv_acs AND EstoqueTemp.Mes_tmp = AcServico.Mes_acs
-                                WHERE Empresa_acs = @EmpresaPar
+                                            AND EstoqueTemp.Comp_tmp = AcServico.Serv_acs AND EstoqueTemp.Mes_tmp = AcServico.Mes_acs)
+                                AND Empresa_acs = @EmpresaPar
                                 AND Obra_acs = @ObraPar
                                 AND Mes_acs = @MesPar
                                 GROUP BY Prod_acs, Contrato_acs, Serv_acs , Item_acs”, codigoEmpresa, If(codigoObra, "").Replace("'", "''"), mesFechar.ToString(“MM/dd/yyyy”)))
