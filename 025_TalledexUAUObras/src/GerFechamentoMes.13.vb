@@ -72,12 +72,26 @@ Partial Public Class GerFechamentoMes
                     If IsNothing(ins) Then
                         cImpPlan.CriarInsumoNoMes(item.Empresa, item.Obra, item.InsumoPl, serv.MesPl, "ROOT", False, Nothing, "")
                         ins = New InsumosTransfNaoAcompanhados
-                        ' After creating the input, the lookup falls back to a looser key of
-                        ' Item and ItemPl, and then to ItmImp prefixed with ".".
-                        ins = listaInsumosNaoAcompTransferir.Where(Function(item4) item4.Item = item.InsumoPl AndAlso item4.ItemPl = item.ItemPl).Select(Function(ins1) ins1).ToList.FirstOrDefault
-                        If IsNothing(ins) Then
-                            ins = New InsumosTransfNaoAcompanhados
-                            ins = listaInsumosNaoAcompTransferir.Where(Function(item5) item5.ItmImp = "." & item.InsumoPl AndAlso item5.ItemPl = item.ItemPl).Select(Function(ins2) ins2).ToList.FirstOrDefault
+                        ' After creating the input, a new entry is built for this service. Its
+                        ' price and ItmImp come from an entry found by a looser key of Item and
+                        ' ItemPl, and then by ItmImp prefixed with ".".
+                        Dim insModelo As InsumosTransfNaoAcompanhados = listaInsumosNaoAcompTransferir.Where(Function(item4) item4.Item = item.InsumoPl AndAlso item4.ItemPl = item.ItemPl).Select(Function(ins1) ins1).ToList.FirstOrDefault
+                        If IsNothing(insModelo) Then
+                            insModelo = listaInsumosNaoAcompTransferir.Where(Function(item5) item5.ItmImp = "." & item.InsumoPl AndAlso item5.ItemPl = item.ItemPl).Select(Function(ins2) ins2).ToList.FirstOrDefault
+                        End If
+                        ins.Empresa = item.Empresa
+                        ins.Obra = item.Obra
+                        ins.Processo = item.Processo
+                        ins.InsumoProc = item.InsumoProc
+                        ins.Item = item.InsumoPl
+                        ins.InsumoPl = item.InsumoPl
+                        ins.ItemPl = item.ItemPl
+                        ins.Contrato = serv.IdContrato
+                        ins.Servico = serv.Servico
+                        ins.Produto = serv.Produto
+                        If Not IsNothing(insModelo) Then
+                            ins.ItmImp = insModelo.ItmImp
+                            ins.PrecoIns = insModelo.PrecoIns
                         End If
                         ins.MesPl = serv.MesPl
                         If item.G1G2 = 1 Then
