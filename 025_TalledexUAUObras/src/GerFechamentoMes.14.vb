@@ -257,6 +257,8 @@ Partial Public Class GerFechamentoMes
 
             For Each itemAdMed In infoAdMed
 
+                If valorAdSiMed <= 0 Then Exit For
+
                 sqlWhereAdSiMed.Clear()
                 sqlWhereAdSiMed.Append(String.Format("WHERE Empresa_AdSiMed = {0}
                                               AND Obra_AdSiMed = '{1}'
@@ -321,6 +323,10 @@ Partial Public Class GerFechamentoMes
                                                                 " And NumAdContSi_AdSiMed =  " & repPl.Num_AdSi)))
 
                         End If
+                    Else
+                        scriptSQL.Clear()
+                        scriptSQL.Append(String.Format("UPDATE AdContSiMed SET NumAdContSi_AdSiMed = /*replace*/ {0}", _
+                                                    sqlWhereAdSiMed.ToString))
                     End If
 
                     scriptSQLList.Add(scriptSQL.ToString)
@@ -370,7 +376,15 @@ Partial Public Class GerFechamentoMes
 
                     repPl2.loadDefaultView(scriptSQL.ToString)
 
-                    If repPl2.RowCount = 0 Then ' INSERT AdsiMed
+                    flagUPD = False
+                    If repPl2.RowCount > 0 AndAlso repPl.DefaultView.EOF = False Then
+                        repAdMed.loadDefaultView(String.Format(" SELECT * FROM AdContSiMed {0}", Replace(sqlWhereAdSiMed.ToString, _
+                                             " And NumAdContSi_AdSiMed = " & itemAdMed.NumAdContSi_AdSiMed, _
+                                             " And NumAdContSi_AdSiMed =  " & repPl.Num_AdSi)))
+                        flagUPD = repAdMed.RowCount > 0
+                    End If
+
+                    If Not flagUPD Then ' INSERT AdsiMed
 
                         If itemAdMed.IsColumnNull("ValorExcedente_AdSiMed") Then
                             valorExcedente = 0
