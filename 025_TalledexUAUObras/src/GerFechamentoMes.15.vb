@@ -35,13 +35,14 @@ Partial Public Class GerFechamentoMes
                 For Each item In listaAgrupada.OrderBy(Function(z) z.MesPl).ToList()
                     retorno = False
                     contador += 1
-                    processos = processos & CStr(item.NumeroProc) & vbCrLf
 
-                    If mesAnterior <> item.MesPl And mesAnterior <> Date.MinValue OrElse contador = listaAgrupada.Count Then
-                        If mesAnterior = Date.MinValue Then
-                            mesAnterior = item.MesPl
-                        End If
+                    If mesAnterior <> item.MesPl And mesAnterior <> Date.MinValue Then
                         AddLogFechamentoAutomatico(dadosObra, mesAnterior, 3, mensagem & processos & "Realize a aplicação de material desses processos, e tente realizar o fechamento novamente.", 1, False)
+                        processos = ""
+                    End If
+                    processos = processos & CStr(item.NumeroProc) & vbCrLf
+                    If contador = listaAgrupada.Count Then
+                        AddLogFechamentoAutomatico(dadosObra, item.MesPl, 3, mensagem & processos & "Realize a aplicação de material desses processos, e tente realizar o fechamento novamente.", 1, False)
                         processos = ""
                     End If
                     mesAnterior = item.MesPl
@@ -198,14 +199,15 @@ Partial Public Class GerFechamentoMes
                 retorno = False
 
                 For Each item In listaAgrupada.OrderBy(Function(z) z.MesPl).ToList()
-                    processos = processos & If(processos <> "", ", ", "") & CStr(item.NumeroProc)
                     contador += 1
 
-                    If mesAnterior <> item.MesPl And mesAnterior <> Date.MinValue OrElse contador = listaAgrupada.Count Then
-                        If mesAnterior = Date.MinValue Then
-                            mesAnterior = item.MesPl
-                        End If
+                    If mesAnterior <> item.MesPl And mesAnterior <> Date.MinValue Then
                         AddLogFechamentoAutomatico(dadosObra, mesAnterior, 4, mensagem & processos & vbCrLf & "Realize o acompanhamento de entrega desses processos, e tente realizar o fechamento novamente.", 1, False)
+                        processos = ""
+                    End If
+                    processos = processos & If(processos <> "", ", ", "") & CStr(item.NumeroProc)
+                    If contador = listaAgrupada.Count Then
+                        AddLogFechamentoAutomatico(dadosObra, item.MesPl, 4, mensagem & processos & vbCrLf & "Realize o acompanhamento de entrega desses processos, e tente realizar o fechamento novamente.", 1, False)
                         processos = ""
                     End If
                     mesAnterior = item.MesPl
