@@ -213,6 +213,7 @@ Partial Public Class GerFechamentoMes
             Dim gerProcessoPagamento As GerProcessoPagamento = New GerProcessoPagamento
             Dim apropriacao As ApropriacaoDataPagamento = New ApropriacaoDataPagamento
             Dim listaDadosParcelaProc As List(Of DadosParcelaProc)
+            Dim mensagensProrrogacao As List(Of String) = New List(Of String)
 
             resultadoExecucao.Sucesso = True
             ' An empty list is a success, and nothing is moved.
@@ -246,10 +247,11 @@ Partial Public Class GerFechamentoMes
                 gerFinanceiro.AtualizacoesDataProrrogacaoParcela(itemLista.Empresa, itemLista.Obra, itemLista.NumProcesso, itemLista.NumParcela, novaDtProrrogacaoParcela, itemLista.TipoDocumento, usuario)
 
                 'Preencher o log
+                log.Clear()
                 log.Append("O campo Data de Prorrogação da parcela foi alterado.")
                 ' Append above adds no line break, so this text continues the same line. log is
-                ' never cleared, so each comment written below carries the entries of every
-                ' installment handled so far in this call.
+                ' cleared for each installment, so each comment written below carries only the
+                ' entry of its own installment.
                 log.AppendLine($"Valor antigo: `{itemLista.DataPagamento}`. Novo valor: `{novaDtProrrogacaoParcela}`")
                 log.AppendLine("".ToString().PadLeft(40, Convert.ToChar("-")))
 
@@ -260,11 +262,11 @@ Partial Public Class GerFechamentoMes
                 gerAnexo.InserirComentario(GerAnexo.TipoComentario.Processo, chaveComentario, logBanco + log.ToString, DateTime.Now, usuario.ToUpper, itemLista.Empresa, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
                 gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chaveComentario, itemLista.Empresa, True)
 
-                resultadoExecucao.AddMensagem($"O campo Data de Prorrogação da parcela {itemLista.NumParcela} foi alterado.")
-                resultadoExecucao.AddMensagem("Empresa: " & itemLista.Empresa & " - " & DescEmpresa)
-                resultadoExecucao.AddMensagem("Obra: " & itemLista.Obra & " - " & DescObra)
-                resultadoExecucao.AddMensagem($"Processo: {itemLista.NumProcesso}")
-                resultadoExecucao.AddMensagem($"Valor antigo: `{itemLista.DataPagamento}`. Novo valor: `{novaDtProrrogacaoParcela}`")
+                mensagensProrrogacao.Add($"O campo Data de Prorrogação da parcela {itemLista.NumParcela} foi alterado.")
+                mensagensProrrogacao.Add("Empresa: " & itemLista.Empresa & " - " & DescEmpresa)
+                mensagensProrrogacao.Add("Obra: " & itemLista.Obra & " - " & DescObra)
+                mensagensProrrogacao.Add($"Processo: {itemLista.NumProcesso}")
+                mensagensProrrogacao.Add($"Valor antigo: `{itemLista.DataPagamento}`. Novo valor: `{novaDtProrrogacaoParcela}`")
 
             Next
 
@@ -291,6 +293,7 @@ Partial Public Class GerFechamentoMes
             Next
 
             ' Success is reported only once every selected process has passed validation.
+            mensagensProrrogacao.ForEach(Sub(m) resultadoExecucao.AddMensagem(m))
             resultadoExecucao.Sucesso = True
             Return resultadoExecucao
         Catch ex As Exception
