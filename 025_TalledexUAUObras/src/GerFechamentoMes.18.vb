@@ -31,14 +31,16 @@ Partial Public Class GerFechamentoMes
 
             ' Deletes from the recordset's current row to its end. Rows before the current
             ' position are not processed.
+            Dim empresaProc = dadosProc.GetColumn("Empresa_Proc")
+            Dim obraProc = dadosProc.GetColumn("Obra_Proc")
             While Not dadosProc.DefaultView.EOF
                 _gerProcessoPagamento.IniciaExclusaoProcesso(dadosProc.GetColumn("Empresa_proc"), dadosProc.GetColumn("Obra_proc"), dadosProc.GetColumn("num_proc"), dadosProc.GetColumn("NumParc_Proc"), usuario)
                 dadosProc.MoveNext()
             End While
 
             result.AddMensagem("Foram excluídos os processos sem confirmação listados.")
-            result.AddMensagem("Empresa: " & dadosProc.GetColumn("Empresa_Proc") & " - " & DirectCast(_gerEmpresas.ConsultarEmpresaChave(dadosProc.GetColumn("Empresa_Proc")), _Empresas).Desc_emp)
-            result.AddMensagem("Obra: " & dadosProc.GetColumn("Obra_Proc") & " - " & DirectCast(_gerObras.ConsultarObraPorChave(dadosProc.GetColumn("Empresa_Proc"), dadosProc.GetColumn("Obra_Proc")), _Obras).Descr_obr)
+            result.AddMensagem("Empresa: " & empresaProc & " - " & DirectCast(_gerEmpresas.ConsultarEmpresaChave(empresaProc), _Empresas).Desc_emp)
+            result.AddMensagem("Obra: " & obraProc & " - " & DirectCast(_gerObras.ConsultarObraPorChave(empresaProc, obraProc), _Obras).Descr_obr)
             result.AddMensagem(msg)
             result.Sucesso = True
 
@@ -160,7 +162,9 @@ Partial Public Class GerFechamentoMes
                         listServicoTransferir.AddRange(listServicoSemTransferencia.Where(Function(lt) lt.Aprovado = 0).AsEnumerable)
 
                         resultInterno = _geracaoTransferenciaVerba.GravarDistribuicaoServico(listServicoTransferir.ToArray)
+                        If Not resultInterno.Sucesso Then resultado.AddMensagem(resultInterno.Mensagem)
                         resultInterno = _geracaoTransferenciaVerba.GravarDistribuicaoEstrutura(listServicoTransferir.ToArray, _usuario)
+                        If Not resultInterno.Sucesso Then resultado.AddMensagem(resultInterno.Mensagem)
 
                         'existem dois listas, uma que irá transferir o valor e outra que o Sis foi aprovada e irá ficar no mês do fechamento
                         listServicoTransferir = New List(Of ServicosFechadosAprov)
@@ -169,6 +173,8 @@ Partial Public Class GerFechamentoMes
                         ' below.
                         listServicoTransferir.AddRange(listServicoSemTransferencia.Where(Function(lt) lt.Aprovado = 1).AsEnumerable)
                         resultInterno = RealizarAcompanhamentoServicoPl(listServicoTransferir, _usuario, mesFechamento)
+                        If Not resultInterno.Sucesso Then resultado.AddMensagem(resultInterno.Mensagem)
+                        resultInterno = resultado
                         'Gerar log de Acompanhamento nos Meses de fechamento
                         For Each serv As ServicosFechadosAprov In listServicoTransferir
                             logItensListaComSolicitacao += "Produto: " & serv.Prod_sf & ", Contrato: " & serv.Contrato_sf & ", ItemPl: " & serv.Item_sf & ", Serviço: " & serv.Comp_sf & vbNewLine
