@@ -376,7 +376,7 @@ Partial Public Class GerFechamentoMes
                         "Empresa : " & listServico.Item(0).Empresa_sf & " - " & DescEmpresa & vbNewLine & _
                         "Obra    : " & listServico.Item(0).Obra_sf & " - " & DescObra & vbNewLine
 
-            If listServico.Count > 1 Then
+            If listServico.Count > 0 Then
 
                 ' Each key is six fields ending in "||", joined by commas, with Distinct sending
                 ' each service once. For example, two services give
@@ -408,22 +408,21 @@ Partial Public Class GerFechamentoMes
                         siAprovado = False
                         contador = contador + 1
 
+                        ' A new month first logs the block of the month before, so each block holds
+                        ' only its own month's services; the last matching service closes the final
+                        ' block. Only the blocking log is written; no event reaches the caller.
+                        If mesAtual <> serv.MesVo_sf AndAlso mesAtual <> Date.MinValue Then
+                            AddLogFechamentoAutomatico(dadosObra, mesAtual, TipoSeveridade.Critico, strModelo & strMensagem & "Exclua as tipologias de produção vinculadas aos serviços, e tente realizar o fechamento novamente.", TipoLog.Bloqueio, False)
+                            strMensagem = ""
+                        End If
+
                         strMensagem = strMensagem & "Serviço : " & serv.Comp_sf & " - " & If(_DicDescComposicoes.ContainsKey(serv.Comp_sf), _DicDescComposicoes(serv.Comp_sf), String.Empty) & vbNewLine & _
                                                     "Item PL : " & serv.Item_sf & vbNewLine & _
                                                     "Produto : " & serv.Prod_sf & vbNewLine & _
                                                     "Contrato: " & serv.Contrato_sf & vbNewLine & vbNewLine
 
-                        ' mesAtual starts as DateTime.MinValue with no Nothing guard, so the first
-                        ' matching service always closes a block of its own. contador counts only
-                        ' matches, so contador = listServico.Count holds only if every service in
-                        ' the list matched.
-                        If (mesAtual <> serv.MesVo_sf) OrElse contador = listServico.Count Then
-
-                            If mesAtual = Nothing Then mesAtual = serv.MesVo_sf
-
-                            ' Unlike the progress check, this writes only the blocking log. No
-                            ' event reaches the caller.
-                            AddLogFechamentoAutomatico(dadosObra, mesAtual, TipoSeveridade.Critico, strModelo & strMensagem & "Exclua as tipologias de produção vinculadas aos serviços, e tente realizar o fechamento novamente.", TipoLog.Bloqueio, False)
+                        If contador = listServico.Where(Function(x) dicTipologias.Contains(String.Format("{0}|{1}|{2}|{3}|{4}|{5}", x.Empresa_sf, x.Obra_sf, x.Prod_sf, x.Contrato_sf, x.Item_sf, x.Comp_sf))).Count() Then
+                            AddLogFechamentoAutomatico(dadosObra, serv.MesVo_sf, TipoSeveridade.Critico, strModelo & strMensagem & "Exclua as tipologias de produção vinculadas aos serviços, e tente realizar o fechamento novamente.", TipoLog.Bloqueio, False)
                             strMensagem = ""
                         End If
 
