@@ -154,16 +154,16 @@ Partial Public Class GerFechamentoMes
                                                   AND Item_pls = '{4}' AND Serv_pls = '{5}' 
                                                   AND Mes_pls = '{6}'", item.Empresa, item.Obra, item.Produto, item.Contrato, item.ItemPl, item.Servico, Format(item.MesPlSaldo, "dd/MM/yyyy"))
 
-                    ' The previous plan's service quantity, when present, takes precedence over
-                    ' the item's own.
-                    If repServicoAnterior.RowCount > 0 Then
+                    ' The previous plan's service quantity, when present and not zero, takes
+                    ' precedence over the item's own.
+                    If repServicoAnterior.RowCount > 0 AndAlso CDec(repServicoAnterior.Qdade_pls) <> 0 Then
 
                         qdadeServ = CDec(repServicoAnterior.Qdade_pls)
 
                     Else
 
-                        ' With no previous service quantity, the item quantity is used, and zero
-                        ' becomes 1 to avoid dividing by zero.
+                        ' With no previous service quantity, or a zero one, the item quantity is used,
+                        ' and zero becomes 1 to avoid dividing by zero.
                         qdadeServ = CDec(If((item.QtdeServ = 0), 1, item.QtdeServ))
 
                     End If
