@@ -36,8 +36,8 @@ Partial Public Class GerFechamentoMes
             Dim PossuiComposicao As Boolean
             Dim compBuscarComposicao As New GerComposicoes
             Dim sucessoValidacaoPred As Boolean = True
-            ' Nothing is Date.MinValue, so the first flagged service always differs from it and
-            ' always raises a notice.
+            ' Nothing is Date.MinValue, so no month has pending text before the first flagged
+            ' service.
             Dim dataMesVoAux As Date = Nothing
 
             '-----------------------------------------------------------------------------
@@ -86,28 +86,35 @@ Partial Public Class GerFechamentoMes
                                                   servicoPred.Comp_sf)
                     If setServicosComPredecessoras.Contains(listaChaves) Then
                         sucessoValidacaoPred = False
+                        '' faz a validacao para nao duplicar os avisos
+                        If dataMesVoAux <> servicoPred.MesVo_sf AndAlso validacaoPredecessora <> "" Then
+                            ''Exibir a validacao para o usuario
+                            _EventosAcoesValue.onExecutarAcao(msgErro & validacaoPredecessora & "Exclua as predecessoras dos serviços e tente realizar o fechamento do mês novamente.")
+                            AddLogFechamentoAutomatico(dadosObra, dataMesVoAux, 1, msgErro & validacaoPredecessora & "Exclua as predecessoras dos serviços e tente realizar o fechamento do mês novamente.", 1, False)
+                            ' Clear the text once it has been sent so those services are not
+                            ' listed again in a later notice.
+                            validacaoPredecessora = ""
+                        End If
                         ''Montar a lista de serviços com predecessoras
                         validacaoPredecessora &= "Serviço : " & servicoPred.Comp_sf & " - " & If(_DicDescComposicoes.ContainsKey(servicoPred.Comp_sf), _DicDescComposicoes(servicoPred.Comp_sf), String.Empty) & vbCrLf &
                         "Item PL : " & servicoPred.Item_sf & vbCrLf &
                         "Produto : " & servicoPred.Prod_sf & vbCrLf &
                         "Contrato: " & servicoPred.Contrato_sf & vbCrLf & vbCrLf
 
-                        '' faz a validacao para nao duplicar os avisos
-                        If dataMesVoAux <> servicoPred.MesVo_sf Then
-                            ''Exibir a validacao para o usuario
-                            _EventosAcoesValue.onExecutarAcao(msgErro & validacaoPredecessora & "Exclua as predecessoras dos serviços e tente realizar o fechamento do mês novamente.")
-                            AddLogFechamentoAutomatico(dadosObra, servicoPred.MesVo_sf, 1, msgErro & validacaoPredecessora & "Exclua as predecessoras dos serviços e tente realizar o fechamento do mês novamente.", 1, False)
-                            ' Clear the text once it has been sent so those services are not
-                            ' listed again in a later notice.
-                            validacaoPredecessora = ""
-                        End If
-                        ' Recording the month only after the check means a notice goes out only
-                        ' when the month changes, so a month raises at most one user message and
-                        ' log entry. This depends on the list being sorted by MesVo_sf so that
-                        ' services of the same month are adjacent.
+                        ' Recording the month only after the check means a notice for a month goes
+                        ' out when the month changes (the last month after the loop), so a month
+                        ' raises at most one user message and log entry. This depends on the list
+                        ' being sorted by MesVo_sf so that services of the same month are adjacent.
                         dataMesVoAux = servicoPred.MesVo_sf
                     End If
                 Next
+
+                If validacaoPredecessora <> "" Then
+                    ''Exibir a validacao para o usuario
+                    _EventosAcoesValue.onExecutarAcao(msgErro & validacaoPredecessora & "Exclua as predecessoras dos serviços e tente realizar o fechamento do mês novamente.")
+                    AddLogFechamentoAutomatico(dadosObra, dataMesVoAux, 1, msgErro & validacaoPredecessora & "Exclua as predecessoras dos serviços e tente realizar o fechamento do mês novamente.", 1, False)
+                    validacaoPredecessora = ""
+                End If
 
 
             End If
@@ -193,6 +200,7 @@ Partial Public Class GerFechamentoMes
                 ''Obtendo o registro de estrutura plan
                 repServico.Filter = "Tipo_ept <> 0"
                 While Not repServico.EOF
+                    dataProximoMes = DateAdd("M", 1, repServico.Mes_pls)
 
                     repEstrutura = compPlanTotal.ConsultarEstruturaPlanPorChave(repServico.Empresa_pls,
                                                                                 repServico.Obra_pls,
@@ -200,7 +208,7 @@ Partial Public Class GerFechamentoMes
                                                                                 repServico.Contrato_pls,
                                                                                 repServico.Item_pls,
                                                                                 repServico.Serv_pls,
-                                                                                repServico.Mes_pls,
+                                                                                dataProximoMes,
                                                                                 repServico.GetColumn("Sequencia"))
 
                     '' Obtenho o Valor e o data + 1 para buscar e criar o serviço no próximo mês
@@ -215,7 +223,7 @@ Partial Public Class GerFechamentoMes
                         contabilizarQtde = False
                     End If
 
-                    MontarInsertUpdateEstruturaPlan(repServico.Empresa_pls, repServico.Obra_pls, repServico.Prod_pls, repServico.Contrato_pls, repServico.Item_pls, repServico.Serv_pls, repServico.Mes_pls, repServico.GetColumn("Sequencia"), qtdePl, usuarioLogin, contabilizarQtde)
+                    MontarInsertUpdateEstruturaPlan(repServico.Empresa_pls, repServico.Obra_pls, repServico.Prod_pls, repServico.Contrato_pls, repServico.Item_pls, repServico.Serv_pls, dataProximoMes, repServico.GetColumn("Sequencia"), qtdePl, usuarioLogin, contabilizarQtde)
 
                     repServico.MoveNext()
 
