@@ -298,8 +298,8 @@ Partial Public Class GerFechamentoMes
             While Not _rsInsumosSaldoVerba.EOF
                 Select Case dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va
                     Case 2, 3 'Se estiver selecionado sem transferir e transferir proporcionalmente não tem porque colocar valor programado em mês diferente
-                        ListaInsumosVerbaComSaldoDistribuindoPorPeriodo = New List(Of SiPendDistribuidoTransfPeriodoMes)
                         For Each mesFechar As MesFechamento In dadosObra.listaMesesDistribTransfSaldoSI
+                            ListaInsumosVerbaComSaldoDistribuindoPorPeriodo = New List(Of SiPendDistribuidoTransfPeriodoMes)
                             ListaInsumosVerbaComSaldoDistribuindoPorPeriodo = MontarListaSiPendenteDistribuindoPorPeriodo _
                                 (CShort(dadosObra.Empresa),
                                 dadosObra.Obra,
