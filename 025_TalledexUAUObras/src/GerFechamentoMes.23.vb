@@ -171,8 +171,8 @@ Partial Public Class GerFechamentoMes
                             resultExec.Sucesso = False
                             resultExec.Mensagem = "Não foi possível realizar o fechamento do mês, pois não há planejamento dos insumos para os meses a serem distribuídos."
 
-                            ' The month details replace the generic message only when distribution
-                            ' months are known.
+                            ' The Mensagem setter appends, so the month details follow the generic
+                            ' message, and only when distribution months are known.
                             If (Not IsNothing(dadosObra) AndAlso
                                 Not IsNothing(dadosObra.listaMesesDistribTransfSaldoSI) AndAlso
                                 dadosObra.listaMesesDistribTransfSaldoSI.Count > 0) Then
@@ -193,7 +193,8 @@ Partial Public Class GerFechamentoMes
             ' Runs even when there are no lump-sum balances or no plan was built. In that case
             ' only the service list, if any, is saved.
             resultExec = GeracaoTransferenciaVerba.GravarDistribuicaoInsumoVerba(listaServicosPlano.ToArray, listaInsumosPlano.ToArray, _rsServicoAnteriorBkp, usuario)
-            ' Success is set no matter what the save returned.
+            If Not resultExec.Sucesso Then Return resultExec
+            ' Success is set once the save has succeeded.
             resultExec.Sucesso = True
 
             Return resultExec
@@ -303,15 +304,18 @@ Partial Public Class GerFechamentoMes
                 ' be detected by comparing with the previous item.
                 For Each item In (From x In listaInsumosVerba Order By x.MesFechamento).ToList
                     cont = cont + 1
-                    str = str & MontarMensagemDadosInsumoVerbaComSaldo(item)
 
                     ' Writes a log entry whenever the month differs from the previous item's
                     ' month, and once more at the last item. The first item does not count as a
                     ' change because dataAx still holds MinValue. Each entry starts with the
                     ' header messages gathered above.
-                    If (dataAx <> item.MesFechamento And dataAx <> DateTime.MinValue) OrElse (cont = listaInsumosVerba.Count) Then
-                        If dataAx = DateTime.MinValue Then dataAx = item.MesFechamento
+                    If (dataAx <> item.MesFechamento And dataAx <> DateTime.MinValue) Then
                         AddLogFechamentoAutomatico(dadosObra, dataAx, 6, resultExec.Mensagem & str, 1, False)
+                        str = ""
+                    End If
+                    str = str & MontarMensagemDadosInsumoVerbaComSaldo(item)
+                    If (cont = listaInsumosVerba.Count) Then
+                        AddLogFechamentoAutomatico(dadosObra, item.MesFechamento, 6, resultExec.Mensagem & str, 1, False)
                         str = ""
                     End If
 
