@@ -43,13 +43,25 @@ Partial Public Class GerFechamentoMes
         For Each dadosInsumo In listaInsumosQtde.OrderBy(Function(x) x.MesFechamento).ToList
 
           i = i + 1
-          strMensagem = strMensagem & MontarMensagemDadosInsumoQtdeComSaldo(dadosInsumo)
 
           ' Entries are sorted by month, so a change of month marks a group boundary. The last
-          ' entry always flushes whatever text is left. The accumulated text already includes
-          ' the current entry and is logged under that entry's month.
+          ' entry always flushes whatever text is left. At a boundary the accumulated text of
+          ' the previous month is logged under that month before the current entry is added.
           If (mesFechamento <> dadosInsumo.MesFechamento And
-                                  mesFechamento <> Date.MinValue) OrElse i = listaInsumosQtde.Count Then
+                                  mesFechamento <> Date.MinValue) Then
+            Me.AddLogFechamentoAutomatico(dadosObra,
+                          mesFechamento,
+                          7,
+                          resultado.Mensagem & strMensagem,
+                          1,
+                          False)
+
+            strMensagem = ""
+          End If
+
+          strMensagem = strMensagem & MontarMensagemDadosInsumoQtdeComSaldo(dadosInsumo)
+
+          If i = listaInsumosQtde.Count Then
 
             If mesFechamento = Date.MinValue Then
               mesFechamento = dadosInsumo.MesFechamento
@@ -216,9 +228,10 @@ Partial Public Class GerFechamentoMes
         'Capturar o mes subsequente para inserir como origem de transferencia (Se isento esta com mes anterior)
         mesSubsequente = listaServNaoAcompapProc.First.MesPl
 
-        ' Matching ignores the insumo code. FirstOrDefault takes the coefficient and price of
-        ' whichever next-month line of this service comes first.
+        ' Matching includes the insumo code, so FirstOrDefault takes the coefficient and price of
+        ' this insumo's next-month line of this service.
         listaInsumosQtdeMesOrigem = listaInsumosQtdeMesSubsequente.Where(Function(x) x.ItemPl = dadosInsumo.ItemPl And
+                                                                                     x.InsumoPl = dadosInsumo.InsumoPl And
                                                                                      x.Servico = dadosInsumo.Servico And
                                                                                      x.Produto = dadosInsumo.Produto And
                                                                                      x.Contrato = dadosInsumo.Contrato).ToList
