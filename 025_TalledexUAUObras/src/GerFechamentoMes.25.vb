@@ -95,16 +95,17 @@ Partial Public Class GerFechamentoMes
                 mdoAprovado = Me.MontaListaAprovadoInsumosFolha(empresa, obra, mesFechamento)
             End If
             Do While Not insumos.EOF
+                calculoEncargos.Clear()
                 ' Read per input, since the choice between charge and labour values depends on
                 ' that input's own total.
                 customiz = Me.RetornaCalculoEncargo(empresa, obra, mesFechamento, insumos.Fields("Ins_cins").Value)
                 Do While Not customiz.EOF
-                    valortotalinsumoMdo = CDec(FormatNumber(mdoTotalAprovado.Where(Function(x) x.InsumoPl = customiz.Fields("Cod_ins").Value).Select(Function(x) x.Valor).FirstOrDefault(), 2))
+                    valortotalinsumoMdo = CDec(FormatNumber(mdoTotalAprovado.Where(Function(x) x.InsumoPl = customiz.Fields("InsumoPL_des").Value).Select(Function(x) x.Valor).FirstOrDefault(), 2))
 
                     ' An input missing from the total list comes back as 0 from FirstOrDefault,
                     ' and this check skips it, which also avoids dividing by zero.
                     If CDec(valortotalinsumoMdo) > 0 Then
-                        For Each insumosMDO In mdoAprovado.Where(Function(x) x.InsumoPl = customiz.Fields("Cod_ins").Value)
+                        For Each insumosMDO In mdoAprovado.Where(Function(x) x.InsumoPl = customiz.Fields("InsumoPL_des").Value)
                             ' Each approved budget item gets the row's value in proportion to its
                             ' share of the input's total. Both amounts are rounded to 2 decimals
                             ' first. Example: total 1000, items of 250 and 750, row value 80: the
@@ -292,7 +293,7 @@ Partial Public Class GerFechamentoMes
                                       AND Obra_itsi = @ObraPar 
                                       AND StatusParc_Proc <> 2
                                       AND Insumos.Encargo_ins = 0
-                           UNION
+                           UNION ALL
                           SELECT COALESCE(
                                   SUM(
                                       (ValorProc_Pag - AcrescParc_Pag + DescParc_Pag) * Porc_itsi
@@ -382,7 +383,7 @@ Partial Public Class GerFechamentoMes
                                 InsumoPL_itsi,
                                 NumProc_itsi,
                                 Obra_itsi
-                        UNION
+                        UNION ALL
                         SELECT InsumoPL_itsi  AS InsumoPL_des,
                                 SUM(
                                     (ValorProc_Pag - AcrescParc_Pag + DescParc_Pag) * Porc_itsi
@@ -461,7 +462,7 @@ Partial Public Class GerFechamentoMes
                                       AND InsumoPL_itsi = @InsumoPar
                                       AND StatusParc_Proc <> 2
                                       AND Insumos.Encargo_ins = 1
-                           UNION
+                           UNION ALL
                           SELECT COALESCE(
                                   SUM(
                                       (ValorProc_Pag - AcrescParc_Pag + DescParc_Pag) * Porc_itsi
