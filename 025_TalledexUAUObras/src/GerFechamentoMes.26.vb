@@ -160,17 +160,18 @@ Partial Public Class GerFechamentoMes
                 ' Date.MinValue.
                 For Each item In listSolic.OrderBy(Function(x) x.MesSolicitacao).ToList()
                     contador += 1
+                    If mesAnterior <> item.MesSolicitacao And mesAnterior <> Date.MinValue Then
+                        AddLogFechamentoAutomatico(dadosObra, mesAnterior, 5, mensagem & mensagemItens & vbCrLf & "Aprove ou excluia as solicitações de replanejamento pendentes, e tente realizar o fechamento do mês novamente.", 1, False)
+                        mensagemItens = ""
+                    End If
                     mensagemItens += "Produto  : " & CStr(item.Produto) & " - " & item.DescricaoProduto _
                                   & vbCrLf & "Contrato : " & CStr(item.Contrato) & " - " & item.DescricaoContrato _
                                   & vbCrLf & "Serviço  : " & item.Servico & " - " & item.DescricaoServico _
                                   & vbCrLf & "Insumo Pl: " & item.InsumoPl & " - " & item.DescricaoInsumoPl _
                                   & vbCrLf & vbCrLf
-                    If (mesAnterior <> item.MesSolicitacao And mesAnterior <> Date.MinValue) OrElse contador = listSolic.Count Then
-                        ' mesAnterior is still MinValue here only when the first item is also the
-                        ' last, that is a one-item list; the log then takes that item's month.
-                        If mesAnterior = Date.MinValue Then
-                            mesAnterior = item.MesSolicitacao
-                        End If
+                    mesAnterior = item.MesSolicitacao
+                    If contador = listSolic.Count Then
+                        ' The last item closes the current month's log under that item's month.
                         AddLogFechamentoAutomatico(dadosObra, mesAnterior, 5, mensagem & mensagemItens & vbCrLf & "Aprove ou excluia as solicitações de replanejamento pendentes, e tente realizar o fechamento do mês novamente.", 1, False)
                         mensagemItens = ""
                     End If
@@ -229,8 +230,11 @@ Partial Public Class GerFechamentoMes
             repSolicitacao.loadDefaultView(sql.ToString)
             If repSolicitacao.RowCount > 0 Then
                 Dim comandosSolicitacao As New ComandosSQLNoQuery
-                comandosSolicitacao.AdicionarComando(String.Format("DELETE FROM AprovacaoPlanejamento WHERE NumSap_ApPlan = {0}", repSolicitacao.Num_sap))
-                comandosSolicitacao.AdicionarComando(String.Format("DELETE FROM SolicitacaoAprovacaoPlanejamento WHERE Num_sap = {0}", repSolicitacao.Num_sap))
+                While Not repSolicitacao.DefaultView.EOF
+                    comandosSolicitacao.AdicionarComando(String.Format("DELETE FROM AprovacaoPlanejamento WHERE NumSap_ApPlan = {0}", repSolicitacao.Num_sap))
+                    comandosSolicitacao.AdicionarComando(String.Format("DELETE FROM SolicitacaoAprovacaoPlanejamento WHERE Num_sap = {0}", repSolicitacao.Num_sap))
+                    repSolicitacao.MoveNext()
+                End While
                 comandosSolicitacao.ExecutarComandos("Excluir SolicitacaoAprovPlanejamento", True, Nothing)
             End If
             resultado.Sucesso = True
