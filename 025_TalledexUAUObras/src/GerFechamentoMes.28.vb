@@ -203,7 +203,7 @@ Partial Public Class GerFechamentoMes
 			                                        AND Comp_hsi = A.Comp_cins
 			                                        AND Ins_hsi = A.Ins_cins
 			                                        ORDER BY DataAlt_hsi DESC) TabHist
-	                            WHERE A.CustoTotalOriginal <> B.CustoTotalOriginal	
+	                            WHERE A.CustoTotalOriginal <> ISNULL(B.CustoTotalOriginal, 0)	
 	                            )
 	                                AS TabCusto
 	                                WHERE TabCusto.CustoTotalAtual > TabCusto.CustoTotalAnterior
