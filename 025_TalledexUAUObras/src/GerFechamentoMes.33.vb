@@ -115,9 +115,9 @@ Partial Public Class GerFechamentoMes
 
                 For Each DadosFechamentoMes As DadosMesFechamento In MesFechamentoList
 
-                    ' The message is overwritten on each pass, so only the last month's text
+                    ' Each month's text is appended on its own line, so every month's text
                     ' reaches MontarMensagemFechamento.
-                    Mensagem = String.Format("Mês {0} da Obra {1} da Empresa {2}. Informe o usuário '{3}' que fechou o mês pela última vez.", DadosFechamentoMes.Mes.ToString("MM/yyyy"), params.Obra, params.Empresa, DadosFechamentoMes.Quem)
+                    Mensagem &= If(Mensagem = "", "", Environment.NewLine) & String.Format("Mês {0} da Obra {1} da Empresa {2}. Informe o usuário '{3}' que fechou o mês pela última vez.", DadosFechamentoMes.Mes.ToString("MM/yyyy"), params.Obra, params.Empresa, DadosFechamentoMes.Quem)
 
                     ' The event is logged only when an event message or an origin was supplied.
                     If (params.MensagemEvento & params.OrigemEV).Trim <> "" Then
