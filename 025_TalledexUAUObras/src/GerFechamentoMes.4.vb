@@ -49,7 +49,9 @@ Partial Public Class GerFechamentoMes
                     chaves = chaves.Substring(0, chaves.Length - 1)
 
                     compInsGeral = GerPlan.ConsultarCompInsPorChavePlanejamento(chaves, True, True, True, True)
-                    keysCompInsDic = MontarDicionarioCompins(compInsGeral)
+                    For Each par In MontarDicionarioCompins(compInsGeral)
+                        If Not keysCompInsDic.ContainsKey(par.Key) Then keysCompInsDic.Add(par.Key, par.Value)
+                    Next
 
                     GerPlan.CarregarInsumoMesPorListaInsumos(empresa, obra, listInsPl)
                     GerPlan.CarregarInsumosGeralPorListaInsumos(listInsPl)
@@ -83,7 +85,7 @@ Partial Public Class GerFechamentoMes
                                             rsItens.Fields("InsumoPL").Value, rsItens.Fields("Mes_pls").Value, usuario)
                             compIns.AddNew(insSiPendGerar.Insumo)
                             If Not insSiPendGerar.InsumoMes Is Nothing Then
-                                insMes.Filter = "Empresa_insm = " & insSiPendGerar.InsumoMes.Empresa_insm & " AND Obra_insm = '" & insSiPendGerar.InsumoMes.Obra_insm & "' AND CodIns_insm = '" & insSiPendGerar.InsumoMes.CodIns_insm & "' AND Mes_insm = '" & insSiPendGerar.InsumoMes.Mes_insm & "'"
+                                insMes.Filter = "Empresa_insm = " & insSiPendGerar.InsumoMes.Empresa_insm & " AND Obra_insm = '" & insSiPendGerar.InsumoMes.Obra_insm & "' AND CodIns_insm = '" & Replace(insSiPendGerar.InsumoMes.CodIns_insm, "'", "''") & "' AND Mes_insm = '" & insSiPendGerar.InsumoMes.Mes_insm & "'"
                                 ' The month row is inserted only if no pending row with the
                                 ' same company, work, supply and month exists.
                                 If insMes.RowCount = 0 Then insMes.AddNew(insSiPendGerar.InsumoMes)
