@@ -182,10 +182,10 @@ Partial Public Class GerFechamentoMes
                 End While
             End If
         Catch ex As Exception
-            ' An exception here is only written to the debug output and is not rethrown.
-            ' Commands queued before it stay in _comandosEmSQL and are still executed by the
-            ' caller.
+            ' An exception here is written to the debug output and rethrown, so the caller
+            ' does not go on to execute the commands queued in _comandosEmSQL.
             Debug.WriteLine(ex.Message)
+            Throw
         End Try
     End Sub
 
