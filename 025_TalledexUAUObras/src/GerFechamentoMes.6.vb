@@ -187,7 +187,7 @@ Partial Public Class GerFechamentoMes
 
         Try
             str.Append("SELECT Empresa_tmp, Obra_tmp, Item_tmp, Prod_tmp, Contrato_tmp, Comp_tmp, Ins_tmp, Mes_tmp, Qtde_tmp, Preco_tmp AS PrecoBruto,
-                                  Preco_tmp - (ips.ValDesconto_itsi * (Preco_tmp/ips.Preco_itsi)) + (ips.ValAcrescimo_itsi * (Preco_tmp/ips.Preco_itsi)) AS Preco_tmp,  NumProc_tmp, InsumoProc_tmp,")
+                                  Preco_tmp - COALESCE(ips.ValDesconto_itsi * (Preco_tmp/NULLIF(ips.Preco_itsi, 0)), 0) + COALESCE(ips.ValAcrescimo_itsi * (Preco_tmp/NULLIF(ips.Preco_itsi, 0)), 0) AS Preco_tmp,  NumProc_tmp, InsumoProc_tmp,")
             ' Total uses the stored Preco_tmp, not the adjusted Preco_tmp alias above, because a
             ' SELECT alias is not visible inside the same select list. ApropDataPgto_procpar is
             ' returned so callers can tell which processes are costed by payment date.
