@@ -187,7 +187,7 @@ Partial Public Class GerFechamentoMes
         ' ">=" here, unlike the ">" and "=" used by the other advance query.
         strSQL.AppendFormat(" WHERE Empresa_adsi = {0} And Obra_adsi = '{1}' AND PlMes_adsi >= '{2}'", empresa, Replace(obra, "'", "''"), Format(CDate(mes), "MM/dd/yyyy"))
 
-        strSQL.Append(" ORDER BY Empresa_adsi, Obra_adsi, PlMes_adsi")
+        strSQL.Append(" ORDER BY Empresa_AdSiMed, Obra_AdSiMed, NumAdContSi_AdSiMed")
 
         objAdContSIMed.loadDefaultView(strSQL.ToString)
 
