@@ -837,7 +837,7 @@ Partial Public Class ImportacaoDetalheImovel
                 If Not recordSet.EOF Then
 
                     'Recupera tamanho da coluna
-                    If recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_VARCHAR Then
+                    If recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_VARCHAR OrElse recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_NVARCHAR OrElse recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_CHAR Then
                         TamanhoColuna = "(" & recordSet.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
                     ElseIf recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_NUMERIC Then
                         TamanhoColuna = "(" & recordSet.Fields("NUMERIC_PRECISION").Value & "," & recordSet.Fields("NUMERIC_SCALE").Value & ")"
@@ -1093,7 +1093,7 @@ Partial Public Class ImportacaoDetalheImovel
 
                                 Case TIPO_DADOS_BD_VARCHAR, TIPO_DADOS_BD_NVARCHAR, TIPO_DADOS_BD_TEXT, TIPO_DADOS_BD_CHAR, TIPO_DADOS_BD_NTEXT
 
-                                    lstValoresCorpo = lstValoresCorpo & "'" & arrayDadosLinha(indiceColuna).ToString.Replace("¦", "|").Replace("'", "´") & "'|"
+                                    lstValoresCorpo = lstValoresCorpo & "'" & arrayDadosLinha(indiceColuna).ToString.Replace("'", "´") & "'|"
 
                                     If itemDicionario.Obrigatorio And (arrayDadosLinha(indiceColuna).ToString() Is Nothing Or arrayDadosLinha(indiceColuna).Length = 0) Then
                                         _inconsistencias.Add("Planilha: [" & nomePlanilha & "] - linha: " & NumCorrigidoLinha.ToString() & " -> " & "O campo [" & itemDicionario.NomeColunaExcel & "] é de preenchimento obrigatório.")
@@ -1238,7 +1238,7 @@ Partial Public Class ImportacaoDetalheImovel
 
                     Next
 
-                    valoresColunasEmComando.Append(lstBD_Planilha & lstValoresCorpo.TrimEnd("|").Replace("|", ",") & ");")
+                    valoresColunasEmComando.Append(lstBD_Planilha & lstValoresCorpo.TrimEnd("|").Replace("|", ",").Replace("¦", "|") & ");")
 
                     If Not ValidarTamanhoListaInconsistencias() Then
                         Exit For
@@ -1289,7 +1289,7 @@ Partial Public Class ImportacaoDetalheImovel
         If PosicaoExpNumero > 0 Then
             Dim ValorDecimal As Decimal = NumeroExp.Substring(0, PosicaoExpNumero - 1).Replace(".", ",")
             ExpNumero = NumeroExp.Substring(PosicaoExpNumero + "E-".Length - 1)
-            NumeroDecimal = "0," & StrDup(ExpNumero - 1, "0") & ValorDecimal.ToString.Replace(",", "").Replace(".", "")
+            NumeroDecimal = If(ValorDecimal < 0, "-", "") & "0," & StrDup(ExpNumero - 1, "0") & Math.Abs(ValorDecimal).ToString.Replace(",", "").Replace(".", "")
         Else
             NumeroDecimal = CDec(NumeroExp.Replace(".", ","))
         End If
