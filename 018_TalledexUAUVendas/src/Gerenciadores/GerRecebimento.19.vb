@@ -152,17 +152,15 @@ Namespace Gerenciadores
                         EntSai.EntSai_es = 0
                         EntSai.Num_es = lngNumControle
                         EntSai.Obra_es = lstObrs(i).Obra
-                        ' The round trip through a "dd/MM/yyyy" string drops the time of day.
-                        ' Parsing it back assumes the current culture reads dates day-first with
-                        ' "/" as separator.
-                        EntSai.Data_es = Convert.ToDateTime(dataConciliacao.ToString("dd/MM/yyyy"))
+                        ' Taking only the date part drops the time of day.
+                        EntSai.Data_es = dataConciliacao.Date
                         EntSai.Usuario_es = DTOAssistenteRecebimento.UsuarioLogado
                         EntSai.Valor_es = valor
                         If oRsObraReserva.Fields("CodCategFinanEntReceb_obrv").Value & "" <> "" Then EntSai.Natureza_es = oRsObraReserva.Fields("CodCategFinanEntReceb_obrv").Value
                         If oRsObraReserva.Fields("CAPEntradaReceb_obrv").Value & "" <> "" Then EntSai.Cap_es = oRsObraReserva.Fields("CAPEntradaReceb_obrv").Value
                         ' This gives the first day of the conciliation month: day 17 of a month
-                        ' becomes day 1 of that month. The same day-first culture is required.
-                        EntSai.MesPL_es = CDate("01/" & Format(dataConciliacao, "MM/yyyy"))
+                        ' becomes day 1 of that month, whatever the current culture.
+                        EntSai.MesPL_es = New Date(dataConciliacao.Year, dataConciliacao.Month, 1)
                         EntSai.NumDoc_es = ""
                         EntSai.Emissao_es = "Crédito C/C"
                         If DTOAssistenteRecebimento.HistContabil & "" <> "" Then EntSai.HistLanc_es = DTOAssistenteRecebimento.HistContabil
@@ -254,7 +252,7 @@ Namespace Gerenciadores
                 ' empty strings.
                 sql.Append($" ,  {IIf(DTOAssistenteRecebimento.CategControleFinanc & "" = "", "NULL", "'" & Replace(DTOAssistenteRecebimento.CategControleFinanc, "'", "''") & "'")} ")
                 sql.Append($" ,  {IIf(DTOAssistenteRecebimento.CapControleFinanc & "" = "", "NULL", "'" & Replace(DTOAssistenteRecebimento.CapControleFinanc, "'", "''") & "'")} ")
-                sql.Append($" ,  {MetodosGerais.FormatarDataBD(CDate("01/" & Format(DTOAssistenteRecebimento.DataRecebimento, "MM/yyyy")), False)} ")
+                sql.Append($" ,  {MetodosGerais.FormatarDataBD(New Date(DTOAssistenteRecebimento.DataRecebimento.Year, DTOAssistenteRecebimento.DataRecebimento.Month, 1), False)} ")
                 sql.Append($"  , '' ")
                 sql.Append($"  , 'Crédito C/C' ")
                 sql.Append($" ,  {IIf(DTOAssistenteRecebimento.HistContControleFinanc & "" = "", "NULL", "'" & Replace(DTOAssistenteRecebimento.HistContControleFinanc, "'", "''") & "'")} ")
