@@ -111,14 +111,16 @@ Partial Public Class GerRecebimento
                         DTOAssistenteRecebimento.Conta = objBoleto.RemoverCRLFMensagem(DTOAssistenteRecebimento.Conta, False)
 
                         'Verifica se existe a conta informada
-                        Using objGerPermissoes As New GerBanco
-                            ' The account is looked up under the company and the already-cleaned
-                            ' Banco. A result of Nothing means the account does not exist.
-                            Dim contaCorrenteConsultada As CCorrenteInfo = objGerPermissoes.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, DTOAssistenteRecebimento.Banco, DTOAssistenteRecebimento.Conta)
-                            If IsNothing(contaCorrenteConsultada) Then
-                                resultadoValidacao.AddMensagem("A conta corrente informada para controle financeiro não existe.")
-                            End If
-                        End Using
+                        If Not String.IsNullOrWhiteSpace(DTOAssistenteRecebimento.Banco) Then
+                            Using objGerPermissoes As New GerBanco
+                                ' The account is looked up under the company and the already-cleaned
+                                ' Banco. A result of Nothing means the account does not exist.
+                                Dim contaCorrenteConsultada As CCorrenteInfo = objGerPermissoes.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, DTOAssistenteRecebimento.Banco, DTOAssistenteRecebimento.Conta)
+                                If IsNothing(contaCorrenteConsultada) Then
+                                    resultadoValidacao.AddMensagem("A conta corrente informada para controle financeiro não existe.")
+                                End If
+                            End Using
+                        End If
                     End If
                 End Using
 
