@@ -28,7 +28,7 @@ Partial Public Class GerControleFisicoOrcamento
                 ' caller's list is left unchanged.
                 If repItensControleFisico.RowCount > 0 Then
                     repItensControleFisico.Filter = ""
-                    repItensControleFisico.Filter = "CodIns_icfo = '" & cbt.CodInsumoCompra & "'"
+                    repItensControleFisico.Filter = "CodIns_icfo = '" & Replace(cbt.CodInsumoCompra, "'", "''") & "'"
 
                     ' Only the first row matching the input code is read. A null ABC item counts
                     ' as 0, so an input with a nonzero ABC item then differs and is processed.

@@ -114,7 +114,7 @@ Partial Public Class GerControleFisicoOrcamento
                         ' afterwards with MoveFirst. This way the next lookup starts from the full
                         ' view at the first row.
                         repCurvaABC.Filter = ""
-                        repCurvaABC.Filter = "CodigoInsumo_iabc = '" & insuControlado.CodInsumoABC & "'"
+                        repCurvaABC.Filter = "CodigoInsumo_iabc = '" & Replace(insuControlado.CodInsumoABC, "'", "''") & "'"
 
                         If Not repCurvaABC.DefaultView.EOF Then
                             ' A null ABC number becomes 0, which later counts as "no ABC link".
@@ -168,7 +168,7 @@ Partial Public Class GerControleFisicoOrcamento
                         repItensControleFisicoOrcamento.Filter = ""
                         ' The NumIcf comes from the first stored row for the purchase insumo code,
                         ' whatever its unit.
-                        repItensControleFisicoOrcamento.Filter = "CodIns_icfo = '" & insuControlado.CodInsumoCompra & "'"
+                        repItensControleFisicoOrcamento.Filter = "CodIns_icfo = '" & Replace(insuControlado.CodInsumoCompra, "'", "''") & "'"
 
                         If Not repItensControleFisicoOrcamento.DefaultView.EOF Then
                             itemConsumoInsumoControlado.NumIcf = repItensControleFisicoOrcamento.Num_icfo
@@ -244,7 +244,7 @@ Partial Public Class GerControleFisicoOrcamento
                     'Carregando no BusinessEntity o item controlado
                     If itemVinculaAbc.CodInsumoABC.Trim <> String.Empty Then
                         repCurvaABC.Filter = ""
-                        repCurvaABC.Filter = "CodigoInsumo_iabc = '" & itemVinculaAbc.CodInsumoABC & "'"
+                        repCurvaABC.Filter = "CodigoInsumo_iabc = '" & Replace(itemVinculaAbc.CodInsumoABC, "'", "''") & "'"
 
                         If Not repCurvaABC.DefaultView.EOF Then
                             ' A null ABC number sets NumIabc to 0, which skips the consumption
@@ -267,7 +267,7 @@ Partial Public Class GerControleFisicoOrcamento
                     ' control row. With an empty repository nothing is appended.
                     If repItensControleFisico.RowCount > 0 Then
                         repItensControleFisico.Filter = ""
-                        repItensControleFisico.Filter = "CodIns_icfo = '" & itemVinculaAbc.CodInsumoCompra & "'"
+                        repItensControleFisico.Filter = "CodIns_icfo = '" & Replace(itemVinculaAbc.CodInsumoCompra, "'", "''") & "'"
 
                         If Not repItensControleFisico.DefaultView.EOF Then
                             If IsDBNull(repItensControleFisico.GetColumn("NumIabc_icfo")) Then
