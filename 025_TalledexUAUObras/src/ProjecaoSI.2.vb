@@ -70,7 +70,7 @@ Partial Public Class ProjecaoSI
                 ' The filter set here also limits the discount loop below to these rows.
                 If rstInsumoMesDesc.RecordCount > 0 Then
                     percDescontoTotal = 0
-                    rstInsumoMesDesc.Filter = "InsumoPl_IDesc = '" & rstInsumoMes.Fields("insumo_inspl").Value & "' AND PlMes_IDesc = '" & rstInsumoMes.Fields("mes_inspl").Value & "'"
+                    rstInsumoMesDesc.Filter = "InsumoPl_IDesc = '" & Replace(rstInsumoMes.Fields("insumo_inspl").Value & "", "'", "''") & "' AND PlMes_IDesc = '" & rstInsumoMes.Fields("mes_inspl").Value & "'"
                     If Not rstInsumoMesDesc.EOF Then
                         percDescontoTotal = rstInsumoMesDesc.Fields("PorcIDescTotal").Value
                     End If
@@ -78,7 +78,7 @@ Partial Public Class ProjecaoSI
 
                 ' Sequences continue from the next free number stored for this input-month, or
                 ' start at 1 when there is none.
-                rstPagamentosSIInsumos.Filter = "Ins_psi = '" & rstInsumoMes.Fields("insumo_inspl").Value & "' AND PlMes_psi = '" & rstInsumoMes.Fields("mes_inspl").Value & "'"
+                rstPagamentosSIInsumos.Filter = "Ins_psi = '" & Replace(rstInsumoMes.Fields("insumo_inspl").Value & "", "'", "''") & "' AND PlMes_psi = '" & rstInsumoMes.Fields("mes_inspl").Value & "'"
                 Dim proxSequenciaPagamento As Integer
                 If rstPagamentosSIInsumos.EOF Then
                     proxSequenciaPagamento = 1

@@ -457,7 +457,7 @@ Partial Public Class GerValidacoesProcessoPagamento
             While Not itProc.DefaultView.EOF
                 vertotsi = 0
                 verSi = 0
-                itSi.Filter = "InsumoProc_itsi = '" & itProc.CodInsProc_Item & "'"
+                itSi.Filter = "InsumoProc_itsi = '" & Replace(itProc.CodInsProc_Item, "'", "''") & "'"
                 While Not itSi.DefaultView.EOF
                     vertotsi = vertotsi + Math.Round((itSi.Qtde_itsi * itSi.Preco_itsi), 2)
                     ' vertotsi rounds each SI line before summing, while verSi rounds only the
