@@ -320,4 +320,30 @@ Public Class ObrasTests
         Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM DepreciacaoMes WHERE NumPat_DepMes = 9701")))
         Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM DepreciacaoMes WHERE NumPat_DepMes = 9702")))
     End Sub
+
+    ''' <summary>
+    ''' 025 GerContaTributo.GravarParcelasContaTributo: when the year's instalments of an account whose unit is not registered
+    ''' can't be deleted, the new ones are refused and the instalment already there stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasDaContaSemUnidadeCadastradaSaoRecusadasEAExistenteFica()
+        _banco.Executar("INSERT INTO ContaTributo (Tipo_ct, Num_ct, Descr_ct, Empresa_ct, ProdUnid_ct, NumPerUnid_ct) VALUES (1, 11571, 'IPTU 11571', 11571, 11571, 1);
+                         INSERT INTO ContaTributoParcela (TipoCt_ctp, NumCt_ctp, AnoExercicio_ctp, Parcela_ctp, Vencimento_ctp, Valor_ctp, TotalParc_ctp) VALUES (1, 11571, 2026, 1, '2026-01-10', 100, 1)")
+        Dim parcelas As New ContaTributoParcelaInfo With {.TipoCt_ctp = 1, .NumCt_ctp = 11571, .AnoExercicio_ctp = 2026, .Vencimento_ctp = #2026-02-10#, .Valor_ctp = 50,
+                                                          .TotalParc_ctp = 2, .Situacao_ctp = 0, .UsrCad_ctp = "ana", .DataCad_ctp = Date.Today}
+
+        Assert.False(New Talledex.UAU.Obras.GerContaTributo().GravarParcelasContaTributo(parcelas).Sucesso)
+        Assert.Equal("1 100", _banco.Consultar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(CAST(MAX(Valor_ctp) AS INT) AS VARCHAR) FROM ContaTributoParcela WHERE NumCt_ctp = 11571"))
+    End Sub
+
+    ''' <summary>025 GerCurvaABC.InserirCurvaABC: a budget numbered above 32767 gets its ABC curve, the first snapshot of that budget.</summary>
+    <Fact>
+    Public Sub CurvaABCDeOrcamentoDeNumeroAcimaDe32767EGravada()
+        _banco.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (11572, 'CA157', 40000, 'Torre')")
+
+        Using curvas As New Talledex.UAU.Obras.GerCurvaABC
+            Assert.True(curvas.InserirCurvaABC(11572, "CA157", 40000, "ana", 0).Sucesso)
+        End Using
+        Assert.Equal("40000 1", _banco.Consultar("SELECT CAST(CodOrc_abc AS VARCHAR) + ' ' + CAST(NumGestao_abc AS VARCHAR) FROM CurvaABC WHERE EmpresaOrc_abc = 11572 AND ObraOrc_abc = 'CA157'"))
+    End Sub
 End Class

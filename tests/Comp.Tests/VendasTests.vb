@@ -146,6 +146,23 @@ Public Class VendasTests
     End Sub
 
     ''' <summary>
+    ''' 018 GerRecebimento.ValidarRecebimentoVenda (private; GerRecebimento.ValidarRecebimento calls it for a sale's
+    ''' receipt): an electronic credit with the account filled and the bank left empty gets the message that both
+    ''' must be filled, with no look-up of the account under an empty bank.
+    ''' </summary>
+    <Fact>
+    Public Sub CreditoEletronicoComContaESemBancoPedeBancoEConta()
+        Dim recebimento As New Talledex.UAU.Vendas.DTOs.Recebimento.DTOAssistenteRecebimento With {.Empresa = 4115, .Banco = "", .Conta = "C1", .HistContabil = ""}
+        Dim formaPagamento As New Talledex.UAU.Vendas.DTOs.Recebimento.DTOFormaPagamento
+        formaPagamento.AdicionarCredEletro(New Talledex.UAU.Vendas.DTOs.Recebimento.DTOCreditoEletronico With {.NumControle = 1, .Valor = 100})
+
+        Dim metodo = GetType(Talledex.UAU.Vendas.Gerenciadores.GerRecebimento).GetMethod("ValidarRecebimentoVenda", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim mensagem = CStr(metodo.Invoke(New Talledex.UAU.Vendas.Gerenciadores.GerRecebimento, New Object() {recebimento, formaPagamento}))
+
+        Assert.Contains("Para efetuar o depósito do crédito eletrônico, os campos Banco e Conta devem estar preenchidos.", mensagem)
+    End Sub
+
+    ''' <summary>
     ''' 018 GerGestaoDebitoFinanciamento.AtualizarControleFinanceiro (private; its caller, the recognition of construction
     ''' interest in GerGestaoDebitoFinanciamento.vb, is kept out): a credit operation (0) takes the outflow entry (EntSai 1)
     ''' of the bank and number, gives it the sale's client and, with the account open for the date, the sale's site.
