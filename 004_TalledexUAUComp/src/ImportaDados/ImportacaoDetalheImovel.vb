@@ -837,13 +837,14 @@ Partial Public Class ImportacaoDetalheImovel
                 If Not recordSet.EOF Then
 
                     'Recupera tamanho da coluna
-                    If recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_VARCHAR OrElse recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_NVARCHAR OrElse recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_CHAR Then
-                        TamanhoColuna = "(" & recordSet.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
-                    ElseIf recordSet.Fields("DATA_TYPE").Value.ToString.ToLower = TIPO_DADOS_BD_NUMERIC Then
-                        TamanhoColuna = "(" & recordSet.Fields("NUMERIC_PRECISION").Value & "," & recordSet.Fields("NUMERIC_SCALE").Value & ")"
-                    Else
-                        TamanhoColuna = ""
-                    End If
+                    Select Case recordSet.Fields("DATA_TYPE").Value.ToString.ToLower
+                        Case TIPO_DADOS_BD_VARCHAR, TIPO_DADOS_BD_NVARCHAR, TIPO_DADOS_BD_CHAR
+                            TamanhoColuna = "(" & recordSet.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
+                        Case TIPO_DADOS_BD_NUMERIC
+                            TamanhoColuna = "(" & recordSet.Fields("NUMERIC_PRECISION").Value & "," & recordSet.Fields("NUMERIC_SCALE").Value & ")"
+                        Case Else
+                            TamanhoColuna = ""
+                    End Select
 
                     If coluna.ChaveDeBusca Then
                         coluna.AceitaNulo = recordSet.Fields("IS_NULLABLE").Value.ToString.ToUpper = "YES"

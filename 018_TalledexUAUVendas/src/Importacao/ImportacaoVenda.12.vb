@@ -121,13 +121,14 @@ Namespace Importacao
                     ' type found there, including numeric, is handled by the branch below and
                     ' written either with (precision,scale) or with no size.
                     If Not rsTabela.EOF Then
-                        If rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_VARCHAR OrElse rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_NVARCHAR OrElse rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_CHAR Then
-                            tamanhoBD = "(" & rsTabela.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
-                        ElseIf rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower() = TIPO_DADOS_BD_NUMERIC Then
-                            tamanhoBD = "(" & rsTabela.Fields("NUMERIC_PRECISION").Value & "," & rsTabela.Fields("NUMERIC_SCALE").Value & ")"
-                        Else
-                            tamanhoBD = ""
-                        End If
+                        Select Case rsTabela.Fields("DATA_TYPE").Value.ToString().CustomToLower()
+                            Case TIPO_DADOS_BD_VARCHAR, TIPO_DADOS_BD_NVARCHAR, TIPO_DADOS_BD_CHAR
+                                tamanhoBD = "(" & rsTabela.Fields("CHARACTER_MAXIMUM_LENGTH").Value & ")"
+                            Case TIPO_DADOS_BD_NUMERIC
+                                tamanhoBD = "(" & rsTabela.Fields("NUMERIC_PRECISION").Value & "," & rsTabela.Fields("NUMERIC_SCALE").Value & ")"
+                            Case Else
+                                tamanhoBD = ""
+                        End Select
 
                         ' Only key columns take the nullability of the real column. Any other
                         ' column is marked as accepting null so that empty cells in the sheet can
