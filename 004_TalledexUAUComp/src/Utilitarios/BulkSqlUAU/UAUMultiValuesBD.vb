@@ -140,51 +140,28 @@ Namespace Utilitarios.BulkSqlUAU
 
 #Region "Execute SQL"
         Protected Function ExecuteDeletesBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
-            If Me.SQLDelete IsNot Nothing Then
-                ' Batches run one at a time on the shared connection. A failing batch does not
-                ' stop the others; its exception is recorded and the remaining batches still run.
-                For Each item As List(Of String) In Me.SQLDelete
-                    Try
-                        ' All statements of a batch go to the server as one command, so up to 500
-                        ' statements share one round trip.
-                        Dim query = String.Join(";", item.ToArray)
-                        Me.Conexao.Execute(query)
-                    Catch ex As SqlException
-                        listaErros.Add(New BDExceptions(ex))
-                    Catch ex As Exception
-                        listaErros.Add(New BDExceptions(ex))
-                    End Try
-                Next
-            End If
-            Return listaErros
+            ' All statements of a batch go to the server as one command, so up to 500 statements
+            ' share one round trip.
+            Return Me.ExecutarLotes(Me.SQLDelete, Function(item) String.Join(";", item.ToArray), listaErros)
         End Function
         Protected Function ExecuteUpdatesBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
-            If Me.SQLUpdate IsNot Nothing Then
-                For Each item As List(Of String) In Me.SQLUpdate
-                    Try
-                        Dim query = String.Join(";", item.ToArray)
-                        Me.Conexao.Execute(query)
-                    Catch ex As SqlException
-                        listaErros.Add(New BDExceptions(ex))
-                    Catch ex As Exception
-                        listaErros.Add(New BDExceptions(ex))
-                    End Try
-                Next
-            End If
-            Return listaErros
-
-
+            Return Me.ExecutarLotes(Me.SQLUpdate, Function(item) String.Join(";", item.ToArray), listaErros)
         End Function
         Protected Function ExecuteInsertsBD(ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
-            If Me.SQLInsert IsNot Nothing Then
-                For Each item As List(Of String) In Me.SQLInsert
+            ' item(0) is the header and the rest are value tuples; joined with commas they form one
+            ' multi-row INSERT per batch. The stored batch is left as it is, header included.
+            Return Me.ExecutarLotes(Me.SQLInsert, Function(item) item(0) & String.Join(",", item.Skip(1).ToArray), listaErros)
+        End Function
+        ''' <summary>
+        ''' Batches run one at a time on the shared connection. A failing batch does not stop the
+        ''' others; its exception is recorded and the remaining batches still run. The command is
+        ''' built inside the Try, so a failure building it is recorded the same way.
+        ''' </summary>
+        Private Function ExecutarLotes(ByVal lotes As List(Of List(Of String)), ByVal montarComando As Func(Of List(Of String), String), ByVal listaErros As List(Of BDExceptions)) As List(Of BDExceptions)
+            If lotes IsNot Nothing Then
+                For Each item As List(Of String) In lotes
                     Try
-                        ' item(0) is the header and the rest are value tuples; joined with commas
-                        ' they form one multi-row INSERT per batch. The stored batch is left as it
-                        ' is, header included.
-                        Dim sintaxeExecute = item(0)
-                        sintaxeExecute += String.Join(",", item.Skip(1).ToArray)
-                        Me.Conexao.Execute(sintaxeExecute)
+                        Me.Conexao.Execute(montarComando(item))
                     Catch ex As SqlException
                         listaErros.Add(New BDExceptions(ex))
                     Catch ex As Exception
@@ -193,7 +170,6 @@ Namespace Utilitarios.BulkSqlUAU
                 Next
             End If
             Return listaErros
-
         End Function
 #End Region
 
