@@ -550,10 +550,6 @@ Public Class GerAplicacaoEstoque
 
                     Next
 
-                    If resultado.Sucesso = False Then
-                        Return resultado
-                    End If
-
                 Next
 
                 Return resultado
