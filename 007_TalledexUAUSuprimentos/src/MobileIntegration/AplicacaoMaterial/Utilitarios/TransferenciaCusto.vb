@@ -85,7 +85,6 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     End If
                 End If
 
-                blnContSim = False
                 dblValorizado = 0
                 lngNumAd = 0
                 blnPrim = True
