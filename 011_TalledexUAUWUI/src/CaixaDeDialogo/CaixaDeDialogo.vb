@@ -372,28 +372,9 @@ Namespace CaixaDeDialogo
                 Throw New Exception("Não foi selecionado nenhuma pasta para ser efetuado a gravação do arquivo.")
             End If
 
-            Dim Qualificador As System.Text.Encoding
-
-            Select Case EncodeArquivo.ToUpper
-				Case "UTF8"
-					Qualificador = System.Text.Encoding.UTF8
-				Case "UTF7"
-					Qualificador = System.Text.Encoding.UTF7
-				Case "UTF32"
-					Qualificador = System.Text.Encoding.UTF32
-				Case "UNICODE"
-                    Qualificador = System.Text.Encoding.Unicode
-				Case "DEFAULT"
-                    Qualificador = System.Text.Encoding.Default
-				Case Else
-					Qualificador = System.Text.Encoding.GetEncoding(EncodeArquivo)
-			End Select
-
             ' Joined with a plain backslash, so NomeArquivo must be a bare file name.
             NomeArquivo = selFolder.SelectedPath & "\" & NomeArquivo
-            Using sw As New StreamWriter(NomeArquivo, False, Qualificador)
-                sw.Write(conteudo)
-            End Using
+            SalvarArquivo(NomeArquivo, conteudo, EncodeArquivo)
 
         Catch ex As Exception
             Throw
