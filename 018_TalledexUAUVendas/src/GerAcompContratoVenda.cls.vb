@@ -337,15 +337,23 @@ Public Class GerAcompContratoVenda
 
     Public Function RetornaItensMedicao(idServicoFiscal As Integer, municipio As Integer, quebrarPorMunicipio As Boolean) As DTOProdutoContratoVenda()
         Try
-            Dim grupos = listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = municipio)) _
-                        .GroupBy(Function(i) New With {Key .Prod = i.Produto, Key .Cod = i.CodServicoFiscal, Key .Mun = If(quebrarPorMunicipio, i.Municipio, 0)})
             ' One stored item of each product is returned, not a copy, so a caller can set its tax
             ' list on it. GerarNotaFiscal adds the quantities and values of its other measurements.
-            Return grupos.Select(Function(g) g.First()).ToArray()
+            Return AgruparItensMedicao(idServicoFiscal, municipio, quebrarPorMunicipio).Select(Function(g) g(0)).ToArray()
         Catch ex As Exception
             Throw
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' The stored items of each product, one list per product in the order RetornaItensMedicao
+    ''' returns the products.
+    ''' </summary>
+    Private Function AgruparItensMedicao(idServicoFiscal As Integer, municipio As Integer, quebrarPorMunicipio As Boolean) As List(Of List(Of DTOProdutoContratoVenda))
+        Return listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = municipio)) _
+                    .GroupBy(Function(i) New With {Key .Prod = i.Produto, Key .Cod = i.CodServicoFiscal, Key .Mun = If(quebrarPorMunicipio, i.Municipio, 0)}) _
+                    .Select(Function(g) g.ToList()).ToList()
     End Function
 
     Public Function GerarNotaFiscal(idServicoFiscal As Integer, municipio As Integer, quebrarPorMunicipio As Boolean, venda As Integer, usuario As String, ByRef logRetorno As String) As Boolean
@@ -366,7 +374,8 @@ Public Class GerAcompContratoVenda
             ' At least one matching item is required; otherwise itens(0) below throws. Each item
             ' needs a non-null ListaImpostosDetalhados, which means the tax calculation must have
             ' run on the original items first.
-            Dim itens = RetornaItensMedicao(idServicoFiscal, municipio, quebrarPorMunicipio).ToList()
+            Dim itensPorProduto = AgruparItensMedicao(idServicoFiscal, municipio, quebrarPorMunicipio)
+            Dim itens = itensPorProduto.Select(Function(g) g(0)).ToList()
             For n As Integer = 0 To itens.Count - 1
                 For nImp = 0 To itens(n).ListaImpostosDetalhados.Count - 1
                     'Valida cap de receita
@@ -401,14 +410,13 @@ Public Class GerAcompContratoVenda
 
             ' A product measured more than once is invoiced with the quantities and values of all
             ' its stored items.
-            Dim itensDoProduto = Function(p As DTOProdutoContratoVenda) listaItens.Where(Function(i) i.IdServicoFiscal = idServicoFiscal AndAlso i.Produto = p.Produto AndAlso i.CodServicoFiscal = p.CodServicoFiscal AndAlso (quebrarPorMunicipio = False OrElse i.Municipio = p.Municipio))
             ' Unlike the tax calculation, this average is not rounded.
-            Dim quantidadeMedia As Double = itens.Average(Function(i) itensDoProduto(i).Sum(Function(x) x.Quantidade))
+            Dim quantidadeMedia As Double = itensPorProduto.Average(Function(g) g.Sum(Function(x) x.Quantidade))
             Dim valorTotalNota As Double = 0
             For n = 0 To itens.Count - 1
                 infoItensNF = New ItensNotaFiscalInfoExt
                 valISSServicos = 0
-                Dim valorProduto As Double = itensDoProduto(itens(n)).Sum(Function(i) i.ValorTotal)
+                Dim valorProduto As Double = itensPorProduto(n).Sum(Function(i) i.ValorTotal)
                 valorTotalNota += valorProduto
                 oGerNotaFiscal.PreencherInfoItensServico(infoItensNF, idNotaFiscalEntrada,
                     itens(n).Empresa, itens(0).Empresa, CStr(itens(n).Produto),
