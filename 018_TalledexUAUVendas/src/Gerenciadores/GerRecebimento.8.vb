@@ -64,13 +64,12 @@ Namespace Gerenciadores
                         tr.BeginTransaction()
                         If assistente.OrigemRecebimento = OrigemRecebimento.Venda Then
                             resultado = Me.RealizarRecebimento(assistente, formaPagamento)
-                            ' The order requests are collected only when this receipt succeeds and
-                            ' will be committed.
-                            If resultado.Sucesso = True Then recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
                         Else
                             resultado = Me.RealizarRecebimentoProposta(assistente, formaPagamento)
-                            If resultado.Sucesso = True Then recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
                         End If
+                        ' The order requests are collected only when this receipt succeeds and
+                        ' will be committed.
+                        If resultado.Sucesso = True Then recebimento.PedidoRecebimento.AddRange(assistente.PedidoReceb)
 
 
                         ' Each receipt commits or rolls back on its own, so a failed receipt
