@@ -147,29 +147,30 @@ Namespace Gerenciadores
                             Next
                             dtoRecebimento.Parcelas.Add(dtoRecebimentoParc)
                         Next
-
-                        ' Recalcula o juros e desconto para aplicar o centavo de arredondamento
-                        If dtoRecebimentoSimplificado.EhRecebimentoIntermediario AndAlso chaveObraContrato.Equals(chavesObraContrato(chavesObraContrato.Count - 1)) Then
-                            ' The total is rounded to cents before the comparison, so only
-                            ' cent-level differences remain.
-                            Dim totalJurosEDesconto As Double = Math.Round(dtoRecebimento.Parcelas.Sum(Function(p) p.ValorLiquidoReceber), 2)
-                            ' Any cent difference between the amount received and the rounded
-                            ' total is moved into a surcharge or a discount. Example: 100.01
-                            ' received against 100.00 gives a surcharge of 0.01.
-                            If dtoRecebimentoSimplificado.ValorLiquidoRecebido > totalJurosEDesconto Then
-                                Dim ValorAcrecimo = Math.Round(dtoRecebimentoSimplificado.ValorLiquidoRecebido - totalJurosEDesconto, 2)
-                                ' The surcharge goes on the first installment of the whole
-                                ' receipt, replacing the value copied there from the request.
-                                dtoRecebimento.Parcelas(0).ValorAcrescimoLanc = ValorAcrecimo
-                            End If
-                            If dtoRecebimentoSimplificado.ValorLiquidoRecebido < totalJurosEDesconto Then
-                                ' Example: 99.99 received against 100.00 gives 0.01, stored on the
-                                ' request rather than on an installment.
-                                Dim ValorDesconto = Math.Round(totalJurosEDesconto - dtoRecebimentoSimplificado.ValorLiquidoRecebido, 2)
-                                dtoRecebimentoSimplificado.ValorDesconto = ValorDesconto
-                            End If
-                        End If
                     Next
+
+                    ' Recalcula o juros e desconto para aplicar o centavo de arredondamento
+                    ' Runs once, after every work/contract pair has been loaded.
+                    If dtoRecebimentoSimplificado.EhRecebimentoIntermediario AndAlso chavesObraContrato.Count > 0 Then
+                        ' The total is rounded to cents before the comparison, so only
+                        ' cent-level differences remain.
+                        Dim totalJurosEDesconto As Double = Math.Round(dtoRecebimento.Parcelas.Sum(Function(p) p.ValorLiquidoReceber), 2)
+                        ' Any cent difference between the amount received and the rounded
+                        ' total is moved into a surcharge or a discount. Example: 100.01
+                        ' received against 100.00 gives a surcharge of 0.01.
+                        If dtoRecebimentoSimplificado.ValorLiquidoRecebido > totalJurosEDesconto Then
+                            Dim ValorAcrecimo = Math.Round(dtoRecebimentoSimplificado.ValorLiquidoRecebido - totalJurosEDesconto, 2)
+                            ' The surcharge goes on the first installment of the whole
+                            ' receipt, replacing the value copied there from the request.
+                            dtoRecebimento.Parcelas(0).ValorAcrescimoLanc = ValorAcrecimo
+                        End If
+                        If dtoRecebimentoSimplificado.ValorLiquidoRecebido < totalJurosEDesconto Then
+                            ' Example: 99.99 received against 100.00 gives 0.01, stored on the
+                            ' request rather than on an installment.
+                            Dim ValorDesconto = Math.Round(totalJurosEDesconto - dtoRecebimentoSimplificado.ValorLiquidoRecebido, 2)
+                            dtoRecebimentoSimplificado.ValorDesconto = ValorDesconto
+                        End If
+                    End If
                 End Using
 
                 Return dtoRecebimento
