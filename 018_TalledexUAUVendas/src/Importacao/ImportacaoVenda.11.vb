@@ -111,10 +111,11 @@ Partial Public Class ImportacaoVenda
                         End If
                         If vendaAtual.VendaVinculada IsNot Nothing Then
 
+                            Dim numeroVendaGravada As Integer = If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), CInt(vendaAtual.Numero))
 
-                            gerVendaBase.AlterarRecebidasParaContasReceberHist(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), CInt(vendaAtual.Numero)))
+                            gerVendaBase.AlterarRecebidasParaContasReceberHist(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, numeroVendaGravada)
 
-                            gerVendaBase.CriarContasReceberHistComissao(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, If(alteraNumeroDasVendas, dicNumVendasAtualizados(String.Format("{0}|{1}|{2}", vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero)), CInt(vendaAtual.Numero)))
+                            gerVendaBase.CriarContasReceberHistComissao(vendaAtual.Empresa, vendaAtual.Obra, vendaAtual.Numero, numeroVendaGravada)
 
                         End If
 
