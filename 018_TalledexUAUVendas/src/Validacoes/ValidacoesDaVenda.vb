@@ -1800,8 +1800,11 @@ Namespace Validacoes
 
                 End If
 
-                If venda.DataCessaoDeDireito.HasValue And listaDeVendas.Where(
-                        Function(v) v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).Count < 1 Then
+                ' The sales of the list that name this one as their next sale, in the same company and site.
+                Dim vendasQueCedemParaEsta As List(Of ObjetosDeNegocio.Venda.Venda) = listaDeVendas.Where(
+                        Function(v) v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).ToList()
+
+                If venda.DataCessaoDeDireito.HasValue And vendasQueCedemParaEsta.Count < 1 Then
                     listaDeMensagemDeErro.Add(
                         "Para a empresa " & venda.Empresa & ", obra " & venda.Obra & ", venda " & venda.Numero &
                         ". Caso exista uma data de cessão, é obrigatório que a venda correspondente esteja registrada como a próxima venda em outra entrada da planilha.")
@@ -1814,8 +1817,7 @@ Namespace Validacoes
                           ". Se houver uma data de assinatura de cessão, é necessário informar a próxima venda.")
                 End If
 
-                If (From v In listaDeVendas
-                    Where v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).Count > 1 Then
+                If vendasQueCedemParaEsta.Count > 1 Then
                     listaDeMensagemDeErro.Add(" [Empresa " & venda.Empresa & " Obra " & venda.Obra & " Venda " & venda.Numero & "]. Não é possível uma venda possuir mais de uma cessão.")
                 End If
 
@@ -1823,8 +1825,7 @@ Namespace Validacoes
                     listaDeMensagemDeErro.Add(" [Empresa " & venda.Empresa & " Obra " & venda.Obra & " Venda " & venda.Numero & "]. Venda de cessão (Cancelada) não pode ter parcela a receber")
                 End If
 
-                vendaCessaoValida = (From v In listaDeVendas
-                                     Where v.Historico.NumNovaVenda.HasValue AndAlso v.Historico.NumNovaVenda = venda.Numero AndAlso v.Empresa = venda.Empresa AndAlso v.Obra = venda.Obra).FirstOrDefault()
+                vendaCessaoValida = vendasQueCedemParaEsta.FirstOrDefault()
                 If Not vendaCessaoValida Is Nothing Then
                     If vendaCessaoValida.Itens.Count <> venda.Itens.Count Then
                         listaDeMensagemDeErro.Add(" [Empresa " & vendaCessaoValida.Empresa & " Obra " & vendaCessaoValida.Obra & " Venda " & vendaCessaoValida.Numero & "]. Os itens da Venda de cessão (Cancelada) devem ser os mesmos da venda atual")
