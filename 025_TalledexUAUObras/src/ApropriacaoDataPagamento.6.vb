@@ -112,10 +112,11 @@ Partial Public Class ApropriacaoDataPagamento
                             ' Accumulates per insumo the amount that must later be removed from
                             ' surplus months.
                             Dim idx As Integer = listaInsumosDevemDestinarSaldo.FindIndex(Function(n) n.insumo = itemProcSi.InsumoProc_itsi)
+                            Dim valorAjuste As Double = CDbl(Math.Min(diferenca, CDec(rsProcMesSeguinte.DefaultView.Fields("Preco_si").Value)))
                             If idx = -1 Then
-                                listaInsumosDevemDestinarSaldo.Add(New AjusteSI() With {.insumo = itemProcSi.InsumoProc_itsi, .valor = CDbl(Math.Min(diferenca, CDec(rsProcMesSeguinte.DefaultView.Fields("Preco_si").Value)))})
+                                listaInsumosDevemDestinarSaldo.Add(New AjusteSI() With {.insumo = itemProcSi.InsumoProc_itsi, .valor = valorAjuste})
                             Else
-                                listaInsumosDevemDestinarSaldo.Item(idx).valor += CDbl(Math.Min(diferenca, CDec(rsProcMesSeguinte.DefaultView.Fields("Preco_si").Value)))
+                                listaInsumosDevemDestinarSaldo.Item(idx).valor += valorAjuste
                             End If
 
                             ' Preco_si caps what one item can take. Example: a gap of 10.00 over

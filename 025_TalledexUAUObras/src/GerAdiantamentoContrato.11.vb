@@ -446,6 +446,10 @@ Partial Public Class GerAdiantamentoContrato
 
         Try
 
+            ' Both checks cover the parent and child processes, the same set used when loading
+            ' balances.
+            processos = String.Join(",", gerSiAprov.BuscarProcessoPaiEFilhos(empresa, obra, numProcPai).Split(","c))
+
             ' The caller passes adSemTemp, so validation always checks the same table the
             ' linking loop used.
             If blnVincPorItem Then
@@ -455,7 +459,6 @@ Partial Public Class GerAdiantamentoContrato
                 ' groups the whole temporary table without a ProcessoPai filter. Because of
                 ' the inner joins, a key that has no real link rows produces no row and is not
                 ' reported. Dif is real minus expected.
-                processos = String.Join(",", gerSiAprov.BuscarProcessoPaiEFilhos(empresa, obra, numProcPai).Split(","c))
                 consulta.AppendLine(String.Format("WITH AdContSiMedTemp AS (
                                   SELECT 
                                       Empresa_AdSiMed, 
@@ -512,10 +515,6 @@ Partial Public Class GerAdiantamentoContrato
                                  WHERE Tab.Dif <> 0",
                                       processos))
             Else
-
-                ' The per-measurement check covers the parent and child processes, the same
-                ' set used when loading balances.
-                processos = String.Join(",", gerSiAprov.BuscarProcessoPaiEFilhos(empresa, obra, numProcPai).Split(","c))
 
                 ' Real links are summed per measurement for the listed processes and then
                 ' compared with the temporary sum. Dif is real minus expected, and only keys
