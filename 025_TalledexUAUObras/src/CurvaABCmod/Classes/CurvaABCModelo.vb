@@ -178,12 +178,7 @@ Namespace CurvaABCmod.Classes
         Public ReadOnly Property itensCurvaABCModelo As ItemCurvaABCModelo()
             Get
 
-                ' Both constructors create the list, so this guard only creates an empty one if
-                ' the list is ever Nothing.
-                If IsNothing(ListaItensCurvaABCModeloValue) Then
-                    ListaItensCurvaABCModeloValue = New List(Of ItemCurvaABCModelo)
-                End If
-
+                ' Both constructors and the load create the list, so it is never Nothing here.
                 itensCurvaABCModeloValue = ListaItensCurvaABCModeloValue.ToArray
                 Return ListaItensCurvaABCModeloValue.ToArray
 
