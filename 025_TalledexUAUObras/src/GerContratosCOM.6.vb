@@ -136,10 +136,8 @@ Partial Public Class GerContratosCOM
             Dim valorTotalPagoAdContEPagamentos As Double
             If itensContSelecionados <> "" AndAlso numItemCont = 0 Then
                 Dim somaPago As Decimal = 0
-                Dim itensSomados As New List(Of String)
-                For Each itemSel As String In MontarListaItensContrato(itensContSelecionados).Split(","c)
-                    If itemSel <> "" AndAlso Not itensSomados.Contains(itemSel) Then
-                        itensSomados.Add(itemSel)
+                For Each itemSel As String In MontarListaItensContrato(itensContSelecionados).Split(","c).Distinct()
+                    If itemSel <> "" Then
                         somaPago += Dec(RetornaValorPagoTotalItemContrato(empresa, obra, contrato, codigoItemContrato, InsPl, compPl, produtoPL, contratoPL, itemPL, 0, validarAdContSiMed, CInt(itemSel)))
                     End If
                 Next
