@@ -363,7 +363,6 @@ Partial Public Class GerFechamentoMes
             Dim gerComposicoes As New GerComposicoes
             Dim siAprovado As Boolean = True
             Dim mesAtual As DateTime = Nothing
-            Dim contador As Integer = 0
             Dim chaveAtual As String = String.Empty
             Dim dicTipologias As New HashSet(Of String)
 
@@ -406,11 +405,10 @@ Partial Public Class GerFechamentoMes
                     If dicTipologias.Contains(chaveAtual) Then
 
                         siAprovado = False
-                        contador = contador + 1
 
                         ' A new month first logs the block of the month before, so each block holds
-                        ' only its own month's services; the last matching service closes the final
-                        ' block. Only the blocking log is written; no event reaches the caller.
+                        ' only its own month's services; the final block is logged after the loop.
+                        ' Only the blocking log is written; no event reaches the caller.
                         If mesAtual <> serv.MesVo_sf AndAlso mesAtual <> Date.MinValue Then
                             AddLogFechamentoAutomatico(dadosObra, mesAtual, TipoSeveridade.Critico, strModelo & strMensagem & "Exclua as tipologias de produção vinculadas aos serviços, e tente realizar o fechamento novamente.", TipoLog.Bloqueio, False)
                             strMensagem = ""
@@ -421,16 +419,17 @@ Partial Public Class GerFechamentoMes
                                                     "Produto : " & serv.Prod_sf & vbNewLine & _
                                                     "Contrato: " & serv.Contrato_sf & vbNewLine & vbNewLine
 
-                        If contador = listServico.Where(Function(x) dicTipologias.Contains(String.Format("{0}|{1}|{2}|{3}|{4}|{5}", x.Empresa_sf, x.Obra_sf, x.Prod_sf, x.Contrato_sf, x.Item_sf, x.Comp_sf))).Count() Then
-                            AddLogFechamentoAutomatico(dadosObra, serv.MesVo_sf, TipoSeveridade.Critico, strModelo & strMensagem & "Exclua as tipologias de produção vinculadas aos serviços, e tente realizar o fechamento novamente.", TipoLog.Bloqueio, False)
-                            strMensagem = ""
-                        End If
-
                         mesAtual = serv.MesVo_sf
 
                     End If
 
                 Next
+
+                ' The block of the last matching service's month, still pending here, is logged
+                ' under that month.
+                If strMensagem <> "" Then
+                    AddLogFechamentoAutomatico(dadosObra, mesAtual, TipoSeveridade.Critico, strModelo & strMensagem & "Exclua as tipologias de produção vinculadas aos serviços, e tente realizar o fechamento novamente.", TipoLog.Bloqueio, False)
+                End If
 
             End If
 
