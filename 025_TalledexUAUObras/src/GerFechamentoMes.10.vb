@@ -30,7 +30,7 @@ Partial Public Class GerFechamentoMes
                     If saidas.DefaultView.EOF Then
                         precoUnit = Talledex.UAU.Comp.MetodosGerais.Round(precoUnit + pluValor, 2, MidpointRounding.AwayFromZero)
                         pluValor = 0
-                    ElseIf saidas.GetColumn("NumProc_sisai") & "-" & saidas.GetColumn("InsumoProc_sisai") <> pluNum And pluNum <> "" Then
+                    ElseIf saidas.GetColumn("NumProc_sisai") & "-" & saidas.GetColumn("InsumoProc_sisai") <> pluNum Then
                         precoUnit = Talledex.UAU.Comp.MetodosGerais.Round(precoUnit + pluValor, 2, MidpointRounding.AwayFromZero)
                         pluValor = 0
                     End If

@@ -63,10 +63,6 @@ Partial Public Class GerFechamentoMes
 
           If i = listaInsumosQtde.Count Then
 
-            If mesFechamento = Date.MinValue Then
-              mesFechamento = dadosInsumo.MesFechamento
-            End If
-
             ' Each log repeats the header lines from resultado.Mensagem ahead of the accumulated
             ' insumo blocks.
             Me.AddLogFechamentoAutomatico(dadosObra,

@@ -169,10 +169,9 @@ Partial Public Class GerFechamentoMes
                                   & vbCrLf & "Serviço  : " & item.Servico & " - " & item.DescricaoServico _
                                   & vbCrLf & "Insumo Pl: " & item.InsumoPl & " - " & item.DescricaoInsumoPl _
                                   & vbCrLf & vbCrLf
-                    mesAnterior = item.MesSolicitacao
                     If contador = listSolic.Count Then
                         ' The last item closes the current month's log under that item's month.
-                        AddLogFechamentoAutomatico(dadosObra, mesAnterior, 5, mensagem & mensagemItens & vbCrLf & "Aprove ou excluia as solicitações de replanejamento pendentes, e tente realizar o fechamento do mês novamente.", 1, False)
+                        AddLogFechamentoAutomatico(dadosObra, item.MesSolicitacao, 5, mensagem & mensagemItens & vbCrLf & "Aprove ou excluia as solicitações de replanejamento pendentes, e tente realizar o fechamento do mês novamente.", 1, False)
                         mensagemItens = ""
                     End If
                     mesAnterior = item.MesSolicitacao
