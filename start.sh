@@ -31,7 +31,7 @@ iniciar spcboavista 9320 mono stubs/SpcBoaVista/bin/Release/SpcBoaVistaStandIn.e
 iniciar correio 2525 maildev --smtp 2525 --ip 127.0.0.1 --disable-web --silent --incoming-user smtp \
   --incoming-pass senha-smtp --mail-directory out/correio
 # The application server, whose listener stops 30 seconds after it starts: started again each time.
-(cd 012_ParcelasTemp/src/bin/Release && while :; do mono ParcelasTempProxy.exe; done) > out/parcelastemp.log 2>&1 &
+(cd src/ParcelasTempProxy/bin/Release && while :; do mono ParcelasTempProxy.exe; done) > out/parcelastemp.log 2>&1 &
 servidores+=($!)
 [ -d stubs/S3/node_modules ] || npm ci --prefix stubs/S3 --no-audit --no-fund >/dev/null
 iniciar s3 4568 node stubs/S3/S3Server.js 4568 out/s3 anexos
