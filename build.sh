@@ -7,5 +7,5 @@ dotnet build Backend.sln -c Release -nologo -v q "-clp:NoSummary;ErrorsOnly" "$@
 site=out/UAUApi
 rm -rf "$site"
 mkdir -p "$site/bin"
-cp 043_UAUApi/src/Global.asax 043_UAUApi/src/Web.config "$site/"
-cp -r 043_UAUApi/src/bin/Release/. "$site/bin/"
+cp src/UAUApi/Global.asax src/UAUApi/Web.config "$site/"
+cp -r src/UAUApi/bin/Release/. "$site/bin/"
