@@ -20,7 +20,7 @@ Public Class JanelasTests
         ' The configurator sits in the bin folder of the API's site; on opening it creates output.txt beside
         ' itself (the "\" it joins with names one file in the site folder here) and reads the site's Web.config.
         Dim site = PastaTemporaria()
-        Dim bin = CopiarSaida("017_UAUWebConfigurador", Path.Combine(site, "bin"))
+        Dim bin = CopiarSaida("UAUWebConfigurador", Path.Combine(site, "bin"))
         Dim saida = Path.Combine(site, "bin\output.txt")
         Rodar(bin, Path.Combine(bin, "UAUWebConfigurador.exe"), "", ate:=Function() File.Exists(saida))
         Assert.True(File.Exists(saida))
@@ -28,7 +28,7 @@ Public Class JanelasTests
 
     <Fact>
     Public Sub VelraVio_compila_os_componentes_pelo_MSBuild()
-        Dim programa = CopiarSaida("023_VelraVio", Path.Combine(PastaTemporaria(), "VelraVio"))
+        Dim programa = CopiarSaida("VelraVio", Path.Combine(PastaTemporaria(), "VelraVio"))
         Dim config = File.ReadAllText(Path.Combine(programa, "Config.json")).Replace("""Componentes"": []",
             """Componentes"": [{""NomeComando"": ""Exemplo"", ""Tipo"": ""CSharp"", ""Projeto"": ""Exemplo.csproj"", ""Saida"": ""saida""}]")
         File.WriteAllText(Path.Combine(programa, "Config.json"), config)
@@ -43,7 +43,7 @@ Public Class JanelasTests
     ''' nothing, so each build the program starts ends in an error, which it writes to LogErros.txt.
     ''' </summary>
     Private Shared Function VelraVioComComponentes() As String
-        Dim programa = CopiarSaida("023_VelraVio", Path.Combine(PastaTemporaria(), "VelraVio"))
+        Dim programa = CopiarSaida("VelraVio", Path.Combine(PastaTemporaria(), "VelraVio"))
         Dim config = File.ReadAllText(Path.Combine(programa, "Config.json")).Replace("""NomeConstVersaoBeta"": """"", """NomeConstVersaoBeta"": ""VersaoBeta""").Replace("""Componentes"": []",
             """Componentes"": [{""NomeComando"": ""Exemplo"", ""Tipo"": ""CSharp"", ""Projeto"": ""Exemplo/Exemplo.csproj"", ""Saida"": ""Exemplo/saida.dll""}," &
             "{""NomeComando"": ""Fixo"", ""Tipo"": ""CSharp"", ""Projeto"": ""Fixo/Fixo.csproj"", ""Saida"": ""Fixo/saida.dll"", ""VersaoFixa"": ""3.0.0.0""}," &
@@ -180,7 +180,7 @@ Public Class JanelasTests
     <Fact>
     Public Sub VelraVio_linhas_removidas_do_modulo_voltam_ao_seu_lugar()
         ' A module's project file after a build that left out its second line (B), marked removed at number 2.
-        Dim programa = Reflection.Assembly.LoadFrom(Path.Combine(Saida("023_VelraVio"), "VelraVio.exe"))
+        Dim programa = Reflection.Assembly.LoadFrom(Path.Combine(Saida("VelraVio"), "VelraVio.exe"))
         Dim componente = Activator.CreateInstance(programa.GetType("VelraVio.Model.Componente"))
         componente.Tipo = "Modulo" : componente.Projeto = "falta.vbp" : componente.Saida = "falta.exe"
         componente.Removidas.Add(Activator.CreateInstance(programa.GetType("VelraVio.Model.ProjetosLinhas"), 2, "B"))

@@ -31,7 +31,7 @@ Public Module Programas
         feito = True
         AddHandler AppDomain.CurrentDomain.AssemblyResolve,
             Function(s, e)
-                Dim arquivo = Path.Combine(Saida("017_UAUWebConfigurador"), New Reflection.AssemblyName(e.Name).Name)
+                Dim arquivo = Path.Combine(Saida("UAUWebConfigurador"), New Reflection.AssemblyName(e.Name).Name)
                 For Each extensao In {".dll", ".exe"}
                     If File.Exists(arquivo & extensao) Then Return Reflection.Assembly.LoadFrom(arquivo & extensao)
                 Next
@@ -41,7 +41,7 @@ Public Module Programas
 
     ''' <summary>The output folder of a part, built in the tests' own configuration.</summary>
     Public Function Saida(parte As String) As String
-        Return Path.Combine(Raiz, parte, "src", "bin", Configuracao)
+        Return Path.Combine(Raiz, "src", parte, "bin", Configuracao)
     End Function
 
     ''' <summary>A new folder under the temporary one, deleted when the tests end.</summary>

@@ -10,7 +10,7 @@ Public Class ServicosTests
 
     <Fact>
     Public Sub GerModulosSvc_AtualizarUauWeb_recebe_os_sites()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8733)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8733)
             Dim cliente As New WcfAtualizarUauWebClient()
             cliente.CriarCanalComunicacaoGerModuloSVC()
             ' Lists of sites of unequal lengths are refused before anything else: an empty answer.
@@ -25,7 +25,7 @@ Public Class ServicosTests
     <Fact>
     Public Sub GerModulosSvc_AtualizarUauWeb_guarda_cada_site_recebido()
         ' The service stops at the Windows service manager before it walks the sites: its list is read here.
-        Dim tipo = Reflection.Assembly.LoadFrom(Path.Combine(Saida("063_part"), "GerModulosSvc.exe")).GetType("AtualizarUauWeb", True)
+        Dim tipo = Reflection.Assembly.LoadFrom(Path.Combine(Saida("GerModulosSvc"), "GerModulosSvc.exe")).GetType("AtualizarUauWeb", True)
         Dim atualizador = Activator.CreateInstance(tipo)
         Dim privado = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         tipo.GetMethod("PreencherColecaoSites", privado).Invoke(atualizador, {New String() {"d1", "d2"}, New String() {"api1", "api2"}, New String() {"1.0.0.1", "1.0.0.2"}, New String() {"pool1", "pool2"}})
@@ -36,7 +36,7 @@ Public Class ServicosTests
     <Fact>
     Public Sub GerModulosSvc_AtualizarUauWeb_rollback_so_copia_o_backup_com_o_pool_parado()
         ' The IIS stand-in has no pools, so the site's pool can't be stopped: the backup must not be copied back.
-        Dim tipo = Reflection.Assembly.LoadFrom(Path.Combine(Saida("063_part"), "GerModulosSvc.exe")).GetType("AtualizarUauWeb", True)
+        Dim tipo = Reflection.Assembly.LoadFrom(Path.Combine(Saida("GerModulosSvc"), "GerModulosSvc.exe")).GetType("AtualizarUauWeb", True)
         ' On Linux the job's "site\bkp\" names one folder beside the site's.
         Dim destino = Path.Combine(PastaTemporaria(), "site")
         Directory.CreateDirectory(destino & "\bkp\")
@@ -47,7 +47,7 @@ Public Class ServicosTests
 
     <Fact>
     Public Sub GerModulosSvc_AtualizarInfoUau_tenta_a_atualizacao()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8732)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8732)
             Dim canal As New DuplexChannelFactory(Of IAtualizarInfoUau)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
                                                                           New EndpointAddress("net.tcp://localhost:8732/GerModulosSvc/AtualizarInfoUau"))
             Dim servico = canal.CreateChannel()
@@ -61,7 +61,7 @@ Public Class ServicosTests
 
     <Fact>
     Public Sub GerModulosSvc_RegUAUComp_copia_o_arquivo_para_a_pasta_do_servico()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8731)
             Dim canal As New DuplexChannelFactory(Of IRegUAUComp)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
                                                                     New EndpointAddress("net.tcp://localhost:8731/GerModulosSvc/RegUAUComp"))
             Dim nome = "copia-" & Guid.NewGuid().ToString("N") & ".txt"
@@ -70,7 +70,7 @@ Public Class ServicosTests
             canal.CreateChannel().CopiarArquivo(origem)
             canal.Abort()
             ' The service joins its folder and the name with "": on Linux that names one file beside the folder.
-            Dim copia = Saida("063_part") & "\" & nome
+            Dim copia = Saida("GerModulosSvc") & "\" & nome
             Try
                 Assert.Equal("conteudo", File.ReadAllText(copia))
             Finally
@@ -82,14 +82,14 @@ Public Class ServicosTests
     <Fact>
     Public Sub GerModulosSvc_ExecutaSetupUAU_copia_o_setup_novo_para_o_destino()
         ' The service reads its folders from its own folder; the version check reads the setup under the "\" name.
-        Dim servico = Saida("063_part")
+        Dim servico = Saida("GerModulosSvc")
         Dim nome = "setup-" & Guid.NewGuid().ToString("N")
         Directory.CreateDirectory(Path.Combine(servico, nome & "o"))
         Directory.CreateDirectory(Path.Combine(servico, nome & "d"))
         File.WriteAllText(Path.Combine(servico, nome & "o", "setup.exe"), "setup")
         File.WriteAllText(Path.Combine(servico, nome & "o\setup.exe"), "setup")
         Try
-            Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+            Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8734)
                 Dim canal As New DuplexChannelFactory(Of IExecutaSetupUAU)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
                                                                              New EndpointAddress("net.tcp://localhost:8734/GerModulosSvc/ExecutaSetupUAU"))
                 canal.CreateChannel().InstalarSetup("/SETUPSP /PO=" & nome & "o /P=" & nome & "d /Asetup.exe /NSetupUAU /V1.0")

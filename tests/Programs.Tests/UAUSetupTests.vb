@@ -3,7 +3,7 @@
 ''' in a folder of made-up files; paths relative, as the tool splits its line on "/").
 ''' </summary>
 Public Class UAUSetupTests
-    Private ReadOnly setup As String = Path.Combine(Saida("035_part"), "UAUSetup.exe")
+    Private ReadOnly setup As String = Path.Combine(Saida("UAUSetup"), "UAUSetup.exe")
 
     Public Sub New()
         GarantirTela()
@@ -26,7 +26,7 @@ Public Class UAUSetupTests
         File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
         ' regsvr32 is given the copy under the "\" name.
         File.WriteAllText(Path.Combine(pasta, "dest\comp.ocx"), "ocx")
-        Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Ffalta.txt /Fleia.txt /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
+        Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Ffalta.txt /Fleia.txt /Fcomp.ocx:vb6", caminho:=Saida("UAUSetup"))
         ' A file missing in the origin is reported and the others are still copied; the file replaced is
         ' kept aside as a hidden backup, deleted at the end.
         Assert.Contains("ERRO: Erro na cópia do arquivo falta.txt", saidaTexto)
@@ -46,17 +46,17 @@ Public Class UAUSetupTests
         ' regsvr32 looks for the copy under the "\" name, where it is not: the registration fails and is reported.
         Dim pasta = PastaComArquivos()
         File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
-        Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Fcomp.ocx:vb6", caminho:=Saida("035_part"), ateEscrever:="Falha tentando registrar arquivo comp.ocx")
+        Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Fcomp.ocx:vb6", caminho:=Saida("UAUSetup"), ateEscrever:="Falha tentando registrar arquivo comp.ocx")
         Assert.Contains("ERRO: Erro na atualização dos módulos ou componentes", saidaTexto)
         Assert.Contains("Falha tentando registrar arquivo comp.ocx", saidaTexto)
     End Sub
 
     <Fact>
     Public Sub COPIARQ_SVC_no_meio_da_linha_registra_pelo_GerModulosSvc()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8731)
             Dim pasta = PastaComArquivos()
             File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
-            Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /SVC /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
+            Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /SVC /Fcomp.ocx:vb6", caminho:=Saida("UAUSetup"))
             Assert.Contains("Iniciar registro dos arquivos pelo serviço UAUGerModulossvc", saidaTexto)
         End Using
     End Sub
@@ -65,7 +65,7 @@ Public Class UAUSetupTests
     Public Sub REGCOMP_registra_o_componente_VB6_pelo_regsvr32()
         ' ureg unregisters the component before any is registered; one regsvr32 cannot find is reported and the
         ' others are still registered (the error then waits in a message box, so the run is ended there).
-        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Ffalta.ocx:vb6 /Fcomp.ocx:vb6:ureg", caminho:=Saida("035_part"), ateEscrever:="stand-in: registered orig\comp.ocx")
+        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Ffalta.ocx:vb6 /Fcomp.ocx:vb6:ureg", caminho:=Saida("UAUSetup"), ateEscrever:="stand-in: registered orig\comp.ocx")
         Assert.Contains("regsvr32 stand-in: unregistered orig\comp.ocx", saidaTexto)
         Assert.Contains("Erro no registro componente falta.ocx , erro 3", saidaTexto)
         Assert.Contains("regsvr32 stand-in: registered orig\comp.ocx", saidaTexto)
@@ -74,7 +74,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub REGCOMP_SVC_registra_pelo_GerModulosSvc()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8731)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6")
             ' Only the service's own registration reports each component; /SVC skips the local one.
             Assert.Contains("Registrando componente comp.ocx", saidaTexto)
@@ -89,7 +89,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub REGCOMP_SVC_em_minusculas_registra_apesar_do_erro_do_setup()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8731)
             ' The service names its setup check by replacing "REGCOMP", which a line in lower case lacks: the check
             ' refuses the command, reports it, and the registration goes on.
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/regcomp /SVC /P=orig /Fcomp.ocx:vb6")
@@ -100,7 +100,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub SETUPSP_pede_a_instalacao_ao_GerModulosSvc()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8734)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/SETUPSP /PO=orig /P=dest /Asetup.exe /NSetupUAU /V1.0.0.0 /RF=4.8")
             Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
             ' The service reads the folders from its own folder, where they don't exist: it reports a missing
@@ -114,7 +114,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub SETUPSP_falha_na_copia_do_setup_segue_para_a_instalacao()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8734)
             ' The setup stands only under the "\" name the version check reads: its copy to dest fails, is logged, and the setup is still asked of the service.
             Dim pasta = PastaComArquivos()
             File.WriteAllText(Path.Combine(pasta, "orig\setup.exe"), "setup")
@@ -130,13 +130,13 @@ Public Class UAUSetupTests
         ' version (2.9.3+<commit> and 2.9.3, as the tests' own xunit.assert.dll): the service reads the setup's
         ' version and finds the file by that version, so it goes on to install it (here the setup fails to
         ' start) instead of reporting it missing.
-        Dim servico = Saida("063_part")
+        Dim servico = Saida("GerModulosSvc")
         Dim nome = "setup-" & Guid.NewGuid().ToString("N")
         Directory.CreateDirectory(Path.Combine(servico, nome & "o"))
         Directory.CreateDirectory(Path.Combine(servico, nome & "d"))
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Assert).Assembly.Location), "xunit.assert.dll"), Path.Combine(servico, nome & "d\setup.exe"))
         Try
-            Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+            Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8734)
                 Dim saidaTexto = Rodar(PastaTemporaria(), setup, "/SETUPSP /PO=" & nome & "o /P=" & nome & "d /Asetup.exe /N" & nome & " /V1.0")
                 Assert.DoesNotContain("não existe o arquivo de instalação do setup", saidaTexto)
                 Assert.Contains("Instalando o Setup UAU", saidaTexto)
@@ -150,7 +150,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub REGCOMPSETUPSP_registra_so_com_o_setup_instalado()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8734)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /P=orig /Fcomp.ocx:vb6 /Asetup.exe /NSetupUAU /V1.0")
             ' The setup is asked of the service first (its SETUPSP job).
             Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
@@ -160,7 +160,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub REGCOMPSETUPSP_SVC_registra_pelo_GerModulosSvc()
-        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+        Using New Servico("GerModulosSvc", "GerModulosSvc.exe", 8731)
             ' With no setup named (no /N) the setup counts as installed: the service gets the REGCOMP line and registers.
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /SVC /P=orig /Fcomp.ocx:vb6")
             Assert.Contains("Registrando componente comp.ocx", saidaTexto)
@@ -169,7 +169,7 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub UPDATEGERMODULOS_chega_ao_MonitorUAU()
-        Using New Servico("052_My", "MonitorUAU.exe", 8736)
+        Using New Servico("MonitorUAU", "MonitorUAU.exe", 8736)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/UPDATEGERMODULOS /PO=orig /Fleia.txt")
             Assert.Contains("Iniciando Atualização do UAUGerModulos", saidaTexto)
             ' The monitor answers; here it stops at the Windows service manager, which Mono lacks.

@@ -230,7 +230,7 @@ Public Class ApiFixture
     ''' seconds after it starts); acao's result.
     ''' </summary>
     Public Function ComServidorDeAplicacao(Of T)(acao As Func(Of T)) As T
-        Dim programa = Path.Combine(raiz, "012_ParcelasTemp", "src", "bin", "Release")
+        Dim programa = Path.Combine(raiz, "src", "ParcelasTempProxy", "bin", "Release")
         Dim servidorDeAplicacao = Path.Combine(pasta, "ParcelasTempProxy-" & Guid.NewGuid().ToString("N"))
         Process.Start("cp", $"-rs ""{programa}"" ""{servidorDeAplicacao}""").WaitForExit()
         ' Mono reads the configuration beside the program's own file, not beside a link to it.
