@@ -1,4 +1,4 @@
-// Stands in for the electronic signature services that 020_TalledexUAUDocumentosDigitais calls: ClickSign (its
+// Stands in for the electronic signature services that Talledex.UAU.DocumentosDigitais calls: ClickSign (its
 // documents, signers, lists and notifications, with the access_token of the query) and Assine Online (its oauth token
 // and its workflow templates, with the Bearer token it gave). A plain HTTP server on 127.0.0.1 that keeps what it is
 // sent and answers from it, in the shapes the client code reads; it sends no e-mail.

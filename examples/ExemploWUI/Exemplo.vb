@@ -1,4 +1,4 @@
-' Example for 011_TalledexUAUWUI: the fiscal module's part in choosing a municipality's service code.
+' Example for Talledex.UAU.WUI: the fiscal module's part in choosing a municipality's service code.
 ' It makes a table of service codes, opens the library's selection dialog with it through
 ' CodigoServicoMunicipioEvents, does the user's part (after a moment, presses "Selecionar" on the
 ' row the dialog shows selected) and prints the row the library hands back.
