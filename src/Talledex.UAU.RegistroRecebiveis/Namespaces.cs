@@ -16,8 +16,8 @@ namespace Talledex.UAU.RegistroRecebiveis.Modelos.Negocio { internal static clas
 
 namespace Talledex.UAU.RegistroRecebiveis.Modelos.TipoCarteira { internal static class NamespaceTipoCarteira { } }
 
-// RegistroRecebiveis.12.cs imports Contracts.Conexao and Contracts.PrincipalSistema from inside
-// this part's namespace.
+// RegistroRecebiveis.ConversaoTransmitidosExclusaoEParcelas.cs imports Contracts.Conexao and
+// Contracts.PrincipalSistema from inside this part's namespace.
 namespace Talledex.UAU.RegistroRecebiveis.Contracts.Conexao { internal static class NamespaceConexao { } }
 
 namespace Talledex.UAU.RegistroRecebiveis.Contracts.PrincipalSistema { internal static class NamespacePrincipalSistema { } }
