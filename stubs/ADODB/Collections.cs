@@ -26,11 +26,11 @@ namespace UAUADODB
             {
                 if (Index is string name)
                 {
-                    foreach (var p in _items)
-                        if (string.Equals(p.Name, name, StringComparison.OrdinalIgnoreCase)) return p;
-                    var np = new NotifyingProperty(name, this);
-                    _items.Add(np);
-                    return np;
+                    foreach (var property in _items)
+                        if (string.Equals(property.Name, name, StringComparison.OrdinalIgnoreCase)) return property;
+                    var added = new NotifyingProperty(name, this);
+                    _items.Add(added);
+                    return added;
                 }
                 return _items[Convert.ToInt32(Index)];
             }
@@ -59,8 +59,8 @@ namespace UAUADODB
             {
                 if (Index is string name)
                 {
-                    foreach (var p in _items)
-                        if (string.Equals(p.Name, name, StringComparison.OrdinalIgnoreCase)) return p;
+                    foreach (var parameter in _items)
+                        if (string.Equals(parameter.Name, name, StringComparison.OrdinalIgnoreCase)) return parameter;
                     throw new IndexOutOfRangeException("Item cannot be found in the collection: " + name);
                 }
                 return _items[Convert.ToInt32(Index)];

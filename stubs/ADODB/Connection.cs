@@ -28,10 +28,10 @@ namespace UAUADODB
             set
             {
                 _connectionString = value ?? "";
-                var b = new DbConnectionStringBuilder { ConnectionString = _connectionString };
-                foreach (var k in KeyProperties)
-                    if (b.TryGetValue(k, out var v)) _properties[k].Value = v;
-                if (b.TryGetValue("Provider", out var p)) Provider = Convert.ToString(p);
+                var builder = new DbConnectionStringBuilder { ConnectionString = _connectionString };
+                foreach (var key in KeyProperties)
+                    if (builder.TryGetValue(key, out var propertyValue)) _properties[key].Value = propertyValue;
+                if (builder.TryGetValue("Provider", out var provider)) Provider = Convert.ToString(provider);
             }
         }
 
@@ -54,19 +54,19 @@ namespace UAUADODB
         internal string SqlConnectionString()
         {
             var src = new DbConnectionStringBuilder { ConnectionString = _connectionString };
-            foreach (var k in KeyProperties)
+            foreach (var key in KeyProperties)
             {
-                var v = _properties[k].Value;
-                if (v != null && !src.ContainsKey(k)) src[k] = v;
+                var value = _properties[key].Value;
+                if (value != null && !src.ContainsKey(key)) src[key] = value;
             }
-            var sb = new SqlConnectionStringBuilder();
+            var sqlBuilder = new SqlConnectionStringBuilder();
             foreach (string key in src.Keys)
             {
                 if (key.Equals("provider", StringComparison.OrdinalIgnoreCase)) continue;
-                try { sb[key] = src[key]; } catch (ArgumentException) { } catch (FormatException) { }
+                try { sqlBuilder[key] = src[key]; } catch (ArgumentException) { } catch (FormatException) { }
             }
-            if (!src.ContainsKey("Connect Timeout") && !src.ContainsKey("Connection Timeout")) sb.ConnectTimeout = ConnectionTimeout;
-            return sb.ConnectionString;
+            if (!src.ContainsKey("Connect Timeout") && !src.ContainsKey("Connection Timeout")) sqlBuilder.ConnectTimeout = ConnectionTimeout;
+            return sqlBuilder.ConnectionString;
         }
 
         public void Open(string ConnectionString = "", string UserID = "", string Password = "", int Options = -1)
@@ -77,13 +77,13 @@ namespace UAUADODB
             if (State == (int)ObjectStateEnum.adStateOpen) throw new InvalidOperationException("Operation is not allowed when the object is open.");
             try
             {
-                var cs = SqlConnectionString();
-                var b = new SqlConnectionStringBuilder(cs);
-                _properties["Data Source"].Value = b.DataSource;
-                _properties["Initial Catalog"].Value = b.InitialCatalog;
-                _properties["User ID"].Value = b.UserID;
-                _properties["Password"].Value = b.Password;
-                _sql = new SqlConnection(cs);
+                var sqlConnectionString = SqlConnectionString();
+                var builder = new SqlConnectionStringBuilder(sqlConnectionString);
+                _properties["Data Source"].Value = builder.DataSource;
+                _properties["Initial Catalog"].Value = builder.InitialCatalog;
+                _properties["User ID"].Value = builder.UserID;
+                _properties["Password"].Value = builder.Password;
+                _sql = new SqlConnection(sqlConnectionString);
                 _sql.Open();
             }
             catch (Exception ex) { _errors.Add(ex); throw; }
@@ -135,9 +135,9 @@ namespace UAUADODB
 
         public void Cancel() { }
 
-        private static System.Data.IsolationLevel ToIsolation(IsolationLevelEnum l)
+        private static System.Data.IsolationLevel ToIsolation(IsolationLevelEnum level)
         {
-            switch (l)
+            switch (level)
             {
                 case IsolationLevelEnum.adXactReadUncommitted: return System.Data.IsolationLevel.ReadUncommitted;
                 case IsolationLevelEnum.adXactRepeatableRead: return System.Data.IsolationLevel.RepeatableRead;

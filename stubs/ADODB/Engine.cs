@@ -50,7 +50,7 @@ namespace UAUADODB
             return sb.ToString();
         }
 
-        internal static SqlCommand Build(ConnectionClass conn, string text, CommandTypeEnum type, IList<Parameter> ps, int timeout, out List<KeyValuePair<Parameter, SqlParameter>> bound)
+        internal static SqlCommand Build(ConnectionClass conn, string text, CommandTypeEnum type, IList<Parameter> parameters, int timeout, out List<KeyValuePair<Parameter, SqlParameter>> bound)
         {
             conn.EnsureOpen();
             var cmd = new SqlCommand { Connection = conn.Sql, Transaction = conn.Transaction, CommandTimeout = timeout };
@@ -68,25 +68,25 @@ namespace UAUADODB
                 cmd.CommandType = System.Data.CommandType.StoredProcedure;
                 cmd.CommandText = text.Trim();
                 string[] names = null;
-                for (int i = 0; i < ps.Count; i++)
+                for (int i = 0; i < parameters.Count; i++)
                 {
-                    string name = ps[i].Name;
+                    string name = parameters[i].Name;
                     if (string.IsNullOrEmpty(name))
                     {
                         names = names ?? DeriveNames(conn, cmd.CommandText);
                         name = i < names.Length ? names[i] : "@p" + i;
                     }
-                    bound.Add(new KeyValuePair<Parameter, SqlParameter>(ps[i], cmd.Parameters.Add(ToSql(ps[i], name.StartsWith("@") ? name : "@" + name))));
+                    bound.Add(new KeyValuePair<Parameter, SqlParameter>(parameters[i], cmd.Parameters.Add(ToSql(parameters[i], name.StartsWith("@") ? name : "@" + name))));
                 }
             }
             else
             {
                 cmd.CommandText = NumberMarkers(text, out int markers);
-                for (int i = 0; i < ps.Count; i++)
+                for (int i = 0; i < parameters.Count; i++)
                 {
-                    string name = markers > 0 ? "@P" + (i + 1) : (ps[i].Name.StartsWith("@") ? ps[i].Name : "@" + ps[i].Name);
+                    string name = markers > 0 ? "@P" + (i + 1) : (parameters[i].Name.StartsWith("@") ? parameters[i].Name : "@" + parameters[i].Name);
                     if (markers > 0 && i >= markers) break;
-                    bound.Add(new KeyValuePair<Parameter, SqlParameter>(ps[i], cmd.Parameters.Add(ToSql(ps[i], name))));
+                    bound.Add(new KeyValuePair<Parameter, SqlParameter>(parameters[i], cmd.Parameters.Add(ToSql(parameters[i], name))));
                 }
             }
             return cmd;
@@ -94,47 +94,47 @@ namespace UAUADODB
 
         private static string[] DeriveNames(ConnectionClass conn, string proc)
         {
-            using (var c = new SqlCommand(proc, conn.Sql, conn.Transaction) { CommandType = System.Data.CommandType.StoredProcedure })
+            using (var command = new SqlCommand(proc, conn.Sql, conn.Transaction) { CommandType = System.Data.CommandType.StoredProcedure })
             {
-                SqlCommandBuilder.DeriveParameters(c);
+                SqlCommandBuilder.DeriveParameters(command);
                 var list = new List<string>();
-                foreach (SqlParameter p in c.Parameters) if (p.Direction != ParameterDirection.ReturnValue) list.Add(p.ParameterName);
+                foreach (SqlParameter parameter in command.Parameters) if (parameter.Direction != ParameterDirection.ReturnValue) list.Add(parameter.ParameterName);
                 return list.ToArray();
             }
         }
 
-        internal static SqlParameter ToSql(Parameter p, string name)
+        internal static SqlParameter ToSql(Parameter parameter, string name)
         {
-            var sp = new SqlParameter { ParameterName = name };
-            object v = p.Value;
-            if (v == null || v is Missing) v = DBNull.Value;
+            var sqlParameter = new SqlParameter { ParameterName = name };
+            object value = parameter.Value;
+            if (value == null || value is Missing) value = DBNull.Value;
             // COM hands ADO a date as an OLE date, where a time of day with no date (day one of year one) falls on 1899-12-30.
-            if (v is DateTime && ((DateTime)v).Ticks < TimeSpan.TicksPerDay) v = DateTime.FromOADate(((DateTime)v).ToOADate());
-            if (p.Type != DataTypeEnum.adEmpty && p.Type != DataTypeEnum.adVariant) sp.SqlDbType = TypeMap.ToSql(p.Type);
-            if (p.Size > 0 && (sp.SqlDbType == SqlDbType.VarChar || sp.SqlDbType == SqlDbType.NVarChar || sp.SqlDbType == SqlDbType.Char || sp.SqlDbType == SqlDbType.NChar || sp.SqlDbType == SqlDbType.VarBinary || sp.SqlDbType == SqlDbType.Binary)) sp.Size = p.Size;
-            if (sp.SqlDbType == SqlDbType.Decimal)
+            if (value is DateTime && ((DateTime)value).Ticks < TimeSpan.TicksPerDay) value = DateTime.FromOADate(((DateTime)value).ToOADate());
+            if (parameter.Type != DataTypeEnum.adEmpty && parameter.Type != DataTypeEnum.adVariant) sqlParameter.SqlDbType = TypeMap.ToSql(parameter.Type);
+            if (parameter.Size > 0 && (sqlParameter.SqlDbType == SqlDbType.VarChar || sqlParameter.SqlDbType == SqlDbType.NVarChar || sqlParameter.SqlDbType == SqlDbType.Char || sqlParameter.SqlDbType == SqlDbType.NChar || sqlParameter.SqlDbType == SqlDbType.VarBinary || sqlParameter.SqlDbType == SqlDbType.Binary)) sqlParameter.Size = parameter.Size;
+            if (sqlParameter.SqlDbType == SqlDbType.Decimal)
             {
-                if (p.Precision > 0) sp.Precision = p.Precision;
-                sp.Scale = p.NumericScale;
+                if (parameter.Precision > 0) sqlParameter.Precision = parameter.Precision;
+                sqlParameter.Scale = parameter.NumericScale;
             }
-            switch (p.Direction)
+            switch (parameter.Direction)
             {
-                case ParameterDirectionEnum.adParamOutput: sp.Direction = ParameterDirection.Output; break;
-                case ParameterDirectionEnum.adParamInputOutput: sp.Direction = ParameterDirection.InputOutput; break;
-                case ParameterDirectionEnum.adParamReturnValue: sp.Direction = ParameterDirection.ReturnValue; break;
-                default: sp.Direction = ParameterDirection.Input; break;
+                case ParameterDirectionEnum.adParamOutput: sqlParameter.Direction = ParameterDirection.Output; break;
+                case ParameterDirectionEnum.adParamInputOutput: sqlParameter.Direction = ParameterDirection.InputOutput; break;
+                case ParameterDirectionEnum.adParamReturnValue: sqlParameter.Direction = ParameterDirection.ReturnValue; break;
+                default: sqlParameter.Direction = ParameterDirection.Input; break;
             }
-            if ((sp.Direction == ParameterDirection.Output || sp.Direction == ParameterDirection.InputOutput) && sp.Size == 0 && (sp.SqlDbType == SqlDbType.VarChar || sp.SqlDbType == SqlDbType.NVarChar)) sp.Size = -1;
-            sp.Value = v;
-            return sp;
+            if ((sqlParameter.Direction == ParameterDirection.Output || sqlParameter.Direction == ParameterDirection.InputOutput) && sqlParameter.Size == 0 && (sqlParameter.SqlDbType == SqlDbType.VarChar || sqlParameter.SqlDbType == SqlDbType.NVarChar)) sqlParameter.Size = -1;
+            sqlParameter.Value = value;
+            return sqlParameter;
         }
 
         /// <summary>Runs the command; every result set is read, the first one is the recordset returned.</summary>
-        internal static RecordsetClass Run(ConnectionClass conn, string text, CommandTypeEnum type, IList<Parameter> ps, int timeout, out int affected)
+        internal static RecordsetClass Run(ConnectionClass conn, string text, CommandTypeEnum type, IList<Parameter> parameters, int timeout, out int affected)
         {
             try
             {
-                var cmd = Build(conn, text, type, ps, timeout, out var bound);
+                var cmd = Build(conn, text, type, parameters, timeout, out var bound);
                 var tables = new List<DataTable>();
                 using (var reader = cmd.ExecuteReader())
                 {

@@ -51,31 +51,31 @@ namespace UAUADODB
 
         // ---- position -------------------------------------------------------------------------
 
-        private bool PendingFilter => _filter is FilterGroupEnum || (_filter is int i && i != 0);
+        private bool PendingFilter => _filter is FilterGroupEnum || (_filter is int number && number != 0);
 
-        private bool Visible(DataRow r)
+        private bool Visible(DataRow row)
         {
-            if (r.RowState == DataRowState.Detached) return false;
-            return r.RowState != DataRowState.Deleted || PendingFilter;
+            if (row.RowState == DataRowState.Detached) return false;
+            return row.RowState != DataRowState.Deleted || PendingFilter;
         }
 
         internal void Rebuild()
         {
             var rows = new List<DataRow>();
-            int group = _filter is FilterGroupEnum g ? (int)g : _filter is int n ? n : 0;
+            int group = _filter is FilterGroupEnum filterGroup ? (int)filterGroup : _filter is int number ? number : 0;
             string expr = _filter as string ?? "";
             if (group == (int)FilterGroupEnum.adFilterPendingRecords || group == (int)FilterGroupEnum.adFilterAffectedRecords)
             {
-                var dv = new DataView(Table, "", "", DataViewRowState.Added | DataViewRowState.ModifiedCurrent | DataViewRowState.Deleted);
-                foreach (DataRowView v in dv) rows.Add(v.Row);
+                var view = new DataView(Table, "", "", DataViewRowState.Added | DataViewRowState.ModifiedCurrent | DataViewRowState.Deleted);
+                foreach (DataRowView rowView in view) rows.Add(rowView.Row);
             }
             else if (expr.Trim().Length > 0 || (_sort ?? "").Trim().Length > 0)
             {
-                var dv = new DataView(Table, expr, _sort ?? "", DataViewRowState.CurrentRows);
-                foreach (DataRowView v in dv) rows.Add(v.Row);
+                var view = new DataView(Table, expr, _sort ?? "", DataViewRowState.CurrentRows);
+                foreach (DataRowView rowView in view) rows.Add(rowView.Row);
             }
             else
-                foreach (DataRow r in Table.Rows) if (r.RowState != DataRowState.Deleted) rows.Add(r);
+                foreach (DataRow row in Table.Rows) if (row.RowState != DataRowState.Deleted) rows.Add(row);
             _view = rows;
             _pos = 0;
             SkipForward();
@@ -101,9 +101,9 @@ namespace UAUADODB
             get
             {
                 if (!_open) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
-                int n = 0;
-                foreach (var r in _view) if (Visible(r)) n++;
-                return n;
+                int count = 0;
+                foreach (var row in _view) if (Visible(row)) count++;
+                return count;
             }
         }
 
@@ -114,8 +114,8 @@ namespace UAUADODB
 
         public void Move(int NumRecords, object Start = null)
         {
-            if (Start is BookmarkEnum b && b == BookmarkEnum.adBookmarkFirst) _pos = 0;
-            else if (Start is BookmarkEnum l && l == BookmarkEnum.adBookmarkLast) _pos = _view.Count - 1;
+            if (Start is BookmarkEnum first && first == BookmarkEnum.adBookmarkFirst) _pos = 0;
+            else if (Start is BookmarkEnum last && last == BookmarkEnum.adBookmarkLast) _pos = _view.Count - 1;
             else if (Start is DataRow row) _pos = _view.IndexOf(row);
             _pos = Math.Max(-1, Math.Min(_view.Count, _pos + NumRecords));
         }
@@ -158,8 +158,8 @@ namespace UAUADODB
             var hits = new HashSet<DataRow>(Table.Select(Criteria));
             int step = SearchDirection == SearchDirectionEnum.adSearchBackward ? -1 : 1;
             if (Start is DataRow row) _pos = _view.IndexOf(row);
-            else if (Start is BookmarkEnum b && b == BookmarkEnum.adBookmarkFirst) _pos = 0;
-            else if (Start is BookmarkEnum l && l == BookmarkEnum.adBookmarkLast) _pos = _view.Count - 1;
+            else if (Start is BookmarkEnum first && first == BookmarkEnum.adBookmarkFirst) _pos = 0;
+            else if (Start is BookmarkEnum last && last == BookmarkEnum.adBookmarkLast) _pos = _view.Count - 1;
             for (_pos += SkipRecords * step; _pos >= 0 && _pos < _view.Count; _pos += step)
                 if (Visible(_view[_pos]) && hits.Contains(_view[_pos])) return;
             _pos = step > 0 ? _view.Count : -1;
@@ -202,7 +202,7 @@ namespace UAUADODB
             get => _conn;
             set
             {
-                if (value is string cs) { var c = new ConnectionClass(); c.Open(cs); _conn = c; }
+                if (value is string connectionString) { var connection = new ConnectionClass(); connection.Open(connectionString); _conn = connection; }
                 else _conn = value as ConnectionClass;
             }
         }
@@ -218,7 +218,7 @@ namespace UAUADODB
             if (LockType != LockTypeEnum.adLockUnspecified) this.LockType = LockType;
             if (Source is Missing || Source == null) Source = this.Source;
             if (!(ActiveConnection is Missing) && ActiveConnection != null) this.ActiveConnection = ActiveConnection;
-            if (Source is Missing || Source == null || (Source is string s0 && s0.Length == 0))
+            if (Source is Missing || Source == null || (Source is string sourceText && sourceText.Length == 0))
             {
                 _open = true;
                 Rebuild();
@@ -351,23 +351,23 @@ namespace UAUADODB
         public void UpdateBatch(AffectEnum AffectRecords = AffectEnum.adAffectAll)
         {
             var rows = new List<DataRow>();
-            foreach (var r in Affected(AffectRecords))
-                if (r.RowState == DataRowState.Added || r.RowState == DataRowState.Modified || r.RowState == DataRowState.Deleted) rows.Add(r);
+            foreach (var row in Affected(AffectRecords))
+                if (row.RowState == DataRowState.Added || row.RowState == DataRowState.Modified || row.RowState == DataRowState.Deleted) rows.Add(row);
             if (_conn != null && _sourceCommand != null && _conn.State == (int)ObjectStateEnum.adStateOpen) WriteBack(rows.ToArray());
-            else foreach (var r in rows) r.AcceptChanges();
+            else foreach (var row in rows) row.AcceptChanges();
         }
 
         public void CancelBatch(AffectEnum AffectRecords = AffectEnum.adAffectAll)
         {
-            foreach (var r in Affected(AffectRecords))
-                if (r.RowState != DataRowState.Unchanged && r.RowState != DataRowState.Detached) r.RejectChanges();
+            foreach (var row in Affected(AffectRecords))
+                if (row.RowState != DataRowState.Unchanged && row.RowState != DataRowState.Detached) row.RejectChanges();
         }
 
         private IEnumerable<DataRow> Affected(AffectEnum affect)
         {
             if (affect == AffectEnum.adAffectCurrent) return new[] { Current };
             var list = new List<DataRow>();
-            foreach (var r in affect == AffectEnum.adAffectGroup ? _view : new List<DataRow>(Table.Rows.Cast())) list.Add(r);
+            foreach (var row in affect == AffectEnum.adAffectGroup ? _view : new List<DataRow>(Table.Rows.Cast())) list.Add(row);
             return list;
         }
 
@@ -379,14 +379,14 @@ namespace UAUADODB
             var select = _sourceCommand.Clone();
             select.Connection = _conn.Sql;
             select.Transaction = _conn.Transaction;
-            using (var da = new SqlDataAdapter(select))
-            using (var cb = new SqlCommandBuilder(da))
+            using (var adapter = new SqlDataAdapter(select))
+            using (var builder = new SqlCommandBuilder(adapter))
             {
-                da.InsertCommand = cb.GetInsertCommand(true);
-                da.UpdateCommand = cb.GetUpdateCommand(true);
-                da.DeleteCommand = cb.GetDeleteCommand(true);
-                foreach (var c in new[] { da.InsertCommand, da.UpdateCommand, da.DeleteCommand }) c.Transaction = _conn.Transaction;
-                da.Update(rows);
+                adapter.InsertCommand = builder.GetInsertCommand(true);
+                adapter.UpdateCommand = builder.GetUpdateCommand(true);
+                adapter.DeleteCommand = builder.GetDeleteCommand(true);
+                foreach (var command in new[] { adapter.InsertCommand, adapter.UpdateCommand, adapter.DeleteCommand }) command.Transaction = _conn.Transaction;
+                adapter.Update(rows);
             }
         }
 
@@ -398,8 +398,8 @@ namespace UAUADODB
             var fresh = Engine.Run(_conn, text, CommandTypeEnum.adCmdText, new List<Parameter>(), _conn.CommandTimeout, out _);
             if (fresh.Table.Rows.Count == 0) return;
             var row = Current;
-            foreach (DataColumn c in fresh.Table.Columns)
-                if (Table.Columns.Contains(c.ColumnName)) row[c.ColumnName] = fresh.Table.Rows[0][c];
+            foreach (DataColumn column in fresh.Table.Columns)
+                if (Table.Columns.Contains(column.ColumnName)) row[column.ColumnName] = fresh.Table.Rows[0][column];
             row.AcceptChanges();
         }
     }
@@ -422,7 +422,7 @@ namespace UAUADODB
 
     internal static class RowsExtensions
     {
-        public static IEnumerable<DataRow> Cast(this DataRowCollection rows) { foreach (DataRow r in rows) yield return r; }
+        public static IEnumerable<DataRow> Cast(this DataRowCollection rows) { foreach (DataRow row in rows) yield return row; }
     }
 
     public class FieldClass : ADODB.Field
@@ -448,10 +448,10 @@ namespace UAUADODB
             set
             {
                 var row = _rs.Current;
-                object v = value == null || value is Missing ? DBNull.Value : value;
-                if (v != DBNull.Value && Column.DataType != typeof(object) && v.GetType() != Column.DataType)
-                    v = Column.DataType == typeof(Guid) ? new Guid(Convert.ToString(v)) : Convert.ChangeType(v, Column.DataType);
-                row[_index] = v;
+                object newValue = value == null || value is Missing ? DBNull.Value : value;
+                if (newValue != DBNull.Value && Column.DataType != typeof(object) && newValue.GetType() != Column.DataType)
+                    newValue = Column.DataType == typeof(Guid) ? new Guid(Convert.ToString(newValue)) : Convert.ChangeType(newValue, Column.DataType);
+                row[_index] = newValue;
             }
         }
 
@@ -466,11 +466,11 @@ namespace UAUADODB
 
         public object UnderlyingValue => OriginalValue;
 
-        public DataTypeEnum Type => Column.ExtendedProperties["adType"] is DataTypeEnum t ? t : TypeMap.FromClr(Column.DataType);
+        public DataTypeEnum Type => Column.ExtendedProperties["adType"] is DataTypeEnum type ? type : TypeMap.FromClr(Column.DataType);
 
         public int DefinedSize
         {
-            get => Column.MaxLength > 0 ? Column.MaxLength : Column.ExtendedProperties["size"] is int s ? s : 0;
+            get => Column.MaxLength > 0 ? Column.MaxLength : Column.ExtendedProperties["size"] is int size ? size : 0;
             set { }
         }
 
@@ -478,8 +478,8 @@ namespace UAUADODB
         {
             get
             {
-                var v = Value;
-                return v is string s ? s.Length : v is byte[] b ? b.Length : v == DBNull.Value ? 0 : DefinedSize;
+                var value = Value;
+                return value is string text ? text.Length : value is byte[] bytes ? bytes.Length : value == DBNull.Value ? 0 : DefinedSize;
             }
         }
 
@@ -488,7 +488,7 @@ namespace UAUADODB
 
         public int Attributes
         {
-            get => (int)FieldAttributeEnum.adFldUpdatable | (Column.ExtendedProperties["nullable"] is bool n && !n ? 0 : (int)(FieldAttributeEnum.adFldIsNullable | FieldAttributeEnum.adFldMayBeNull));
+            get => (int)FieldAttributeEnum.adFldUpdatable | (Column.ExtendedProperties["nullable"] is bool nullable && !nullable ? 0 : (int)(FieldAttributeEnum.adFldIsNullable | FieldAttributeEnum.adFldMayBeNull));
             set { }
         }
 

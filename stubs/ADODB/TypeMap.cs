@@ -6,9 +6,9 @@ namespace UAUADODB
 {
     internal static class TypeMap
     {
-        public static Type ToClr(DataTypeEnum t)
+        public static Type ToClr(DataTypeEnum type)
         {
-            switch (t)
+            switch (type)
             {
                 case DataTypeEnum.adTinyInt: case DataTypeEnum.adUnsignedTinyInt: return typeof(byte);
                 case DataTypeEnum.adSmallInt: case DataTypeEnum.adUnsignedSmallInt: return typeof(short);
@@ -26,26 +26,26 @@ namespace UAUADODB
             }
         }
 
-        public static DataTypeEnum FromClr(Type t)
+        public static DataTypeEnum FromClr(Type type)
         {
-            if (t == typeof(byte)) return DataTypeEnum.adUnsignedTinyInt;
-            if (t == typeof(short)) return DataTypeEnum.adSmallInt;
-            if (t == typeof(int)) return DataTypeEnum.adInteger;
-            if (t == typeof(long)) return DataTypeEnum.adBigInt;
-            if (t == typeof(float)) return DataTypeEnum.adSingle;
-            if (t == typeof(double)) return DataTypeEnum.adDouble;
-            if (t == typeof(decimal)) return DataTypeEnum.adNumeric;
-            if (t == typeof(bool)) return DataTypeEnum.adBoolean;
-            if (t == typeof(Guid)) return DataTypeEnum.adGUID;
-            if (t == typeof(DateTime)) return DataTypeEnum.adDBTimeStamp;
-            if (t == typeof(byte[])) return DataTypeEnum.adVarBinary;
-            if (t == typeof(object)) return DataTypeEnum.adVariant;
+            if (type == typeof(byte)) return DataTypeEnum.adUnsignedTinyInt;
+            if (type == typeof(short)) return DataTypeEnum.adSmallInt;
+            if (type == typeof(int)) return DataTypeEnum.adInteger;
+            if (type == typeof(long)) return DataTypeEnum.adBigInt;
+            if (type == typeof(float)) return DataTypeEnum.adSingle;
+            if (type == typeof(double)) return DataTypeEnum.adDouble;
+            if (type == typeof(decimal)) return DataTypeEnum.adNumeric;
+            if (type == typeof(bool)) return DataTypeEnum.adBoolean;
+            if (type == typeof(Guid)) return DataTypeEnum.adGUID;
+            if (type == typeof(DateTime)) return DataTypeEnum.adDBTimeStamp;
+            if (type == typeof(byte[])) return DataTypeEnum.adVarBinary;
+            if (type == typeof(object)) return DataTypeEnum.adVariant;
             return DataTypeEnum.adVarChar;
         }
 
-        public static SqlDbType ToSql(DataTypeEnum t)
+        public static SqlDbType ToSql(DataTypeEnum type)
         {
-            switch (t)
+            switch (type)
             {
                 case DataTypeEnum.adTinyInt: case DataTypeEnum.adUnsignedTinyInt: return SqlDbType.TinyInt;
                 case DataTypeEnum.adSmallInt: case DataTypeEnum.adUnsignedSmallInt: return SqlDbType.SmallInt;
