@@ -101,7 +101,7 @@ namespace UAUADODB
 
         public Recordset Execute(string CommandText, [System.Runtime.InteropServices.Optional] ref object RecordsAffected, int Options = -1)
         {
-            var type = Options == -1 ? CommandTypeEnum.adCmdText : (CommandTypeEnum)(Options & 0x30F);
+            var type = Options == (int)CommandTypeEnum.adCmdUnspecified ? CommandTypeEnum.adCmdText : (CommandTypeEnum)(Options & 0x30F);
             if (type == 0) type = CommandTypeEnum.adCmdText;
             var rs = Engine.Run(this, CommandText, type, new List<Parameter>(), CommandTimeout, out int affected);
             RecordsAffected = affected;

@@ -51,7 +51,7 @@ namespace UAUADODB
 
         // ---- position -------------------------------------------------------------------------
 
-        private bool PendingFilter => _filter is FilterGroupEnum || (_filter is int number && number != 0);
+        private bool PendingFilter => _filter is FilterGroupEnum || (_filter is int number && number != (int)FilterGroupEnum.adFilterNone);
 
         private bool Visible(DataRow row)
         {
@@ -62,7 +62,7 @@ namespace UAUADODB
         internal void Rebuild()
         {
             var rows = new List<DataRow>();
-            int group = _filter is FilterGroupEnum filterGroup ? (int)filterGroup : _filter is int number ? number : 0;
+            int group = _filter is FilterGroupEnum filterGroup ? (int)filterGroup : _filter is int number ? number : (int)FilterGroupEnum.adFilterNone;
             string expr = _filter as string ?? "";
             if (group == (int)FilterGroupEnum.adFilterPendingRecords || group == (int)FilterGroupEnum.adFilterAffectedRecords)
             {
@@ -234,7 +234,7 @@ namespace UAUADODB
             else
             {
                 if (_conn == null) throw new InvalidOperationException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.");
-                var type = Options == -1 ? CommandTypeEnum.adCmdText : (CommandTypeEnum)(Options & 0x30F);
+                var type = Options == (int)CommandTypeEnum.adCmdUnspecified ? CommandTypeEnum.adCmdText : (CommandTypeEnum)(Options & 0x30F);
                 filled = Engine.Run(_conn, Convert.ToString(Source), type, new List<Parameter>(), _conn.CommandTimeout, out _);
             }
             var tables = new List<DataTable> { filled.Table };
@@ -267,8 +267,7 @@ namespace UAUADODB
         {
             if (_more.Count == 0) return null;
             var rs = new RecordsetClass();
-            var tables = new List<DataTable>(_more);
-            rs.Load(_conn, tables, null);
+            rs.Load(_conn, new List<DataTable>(_more), null);
             return rs;
         }
 
