@@ -25,11 +25,11 @@ Public Class GerModulosSvc
 
         'net.tcp (sob o Mono o pipe nomeado não abre sessão duplex) é para permitir que a notificação dos callbacks chegue ao cliente pois utiliza outra thread para essepropósito
 
-        Dim netNamedPipeBindingRegUauComp As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
-        netNamedPipeBindingRegUauComp.ReceiveTimeout = New TimeSpan(0, 10, 0) 'espera 10min qpara o timeout
-        netNamedPipeBindingRegUauComp.SendTimeout = New TimeSpan(0, 10, 0) 'espera 10min qpara o timeout
+        Dim netTcpBindingRegUauComp As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
+        netTcpBindingRegUauComp.ReceiveTimeout = New TimeSpan(0, 10, 0) 'espera 10min qpara o timeout
+        netTcpBindingRegUauComp.SendTimeout = New TimeSpan(0, 10, 0) 'espera 10min qpara o timeout
         Dim hostRegUAUComp As New ServiceHost(GetType(RegUAUComp), New System.Uri("net.tcp://localhost:8731/GerModulosSvc/"))
-        hostRegUAUComp.AddServiceEndpoint(GetType(IRegUAUComp), netNamedPipeBindingRegUauComp, "RegUAUComp")
+        hostRegUAUComp.AddServiceEndpoint(GetType(IRegUAUComp), netTcpBindingRegUauComp, "RegUAUComp")
         Dim smb As ServiceModel.Description.ServiceDebugBehavior = hostRegUAUComp.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smb Is Nothing Then
             smb = New ServiceModel.Description.ServiceDebugBehavior()
@@ -41,9 +41,9 @@ Public Class GerModulosSvc
         hostRegUAUComp.Open(tempo)
         hosts.Add(hostRegUAUComp)
 
-        Dim netNamedPipeBindingInfoUau As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
+        Dim netTcpBindingInfoUau As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
         Dim AtualziarInfoUau As New ServiceHost(GetType(AtualizarInfoUau), New System.Uri("net.tcp://localhost:8732/GerModulosSvc/"))
-        AtualziarInfoUau.AddServiceEndpoint(GetType(IAtualizarInfoUau), netNamedPipeBindingInfoUau, "AtualizarInfoUau")
+        AtualziarInfoUau.AddServiceEndpoint(GetType(IAtualizarInfoUau), netTcpBindingInfoUau, "AtualizarInfoUau")
         Dim smbUau As ServiceModel.Description.ServiceDebugBehavior = AtualziarInfoUau.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbUau Is Nothing Then
             smbUau = New ServiceModel.Description.ServiceDebugBehavior()
@@ -55,9 +55,9 @@ Public Class GerModulosSvc
         AtualziarInfoUau.Open(tempo)
         hosts.Add(AtualziarInfoUau)
 
-        Dim netNamedPipeBindRegUAUcomp As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
+        Dim netTcpBindingUauWeb As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
         Dim hostAtualizarUauWeb As New ServiceHost(GetType(AtualizarUauWeb), New System.Uri("net.tcp://localhost:8733/GerModulosSvc/"))
-        hostAtualizarUauWeb.AddServiceEndpoint(GetType(IAtualizarUauWeb), netNamedPipeBindRegUAUcomp, "AtualizarUauWeb")
+        hostAtualizarUauWeb.AddServiceEndpoint(GetType(IAtualizarUauWeb), netTcpBindingUauWeb, "AtualizarUauWeb")
         Dim smbRegUau As ServiceModel.Description.ServiceDebugBehavior = hostAtualizarUauWeb.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbRegUau Is Nothing Then
             smbRegUau = New ServiceModel.Description.ServiceDebugBehavior()
@@ -72,7 +72,7 @@ Public Class GerModulosSvc
 
         'Expoe o Interface que consulta os componentes do uau depois da instalação
         Dim hostExecutaSetupUAU As New ServiceHost(GetType(ExecutaSetupUAU), New System.Uri("net.tcp://localhost:8734/GerModulosSvc/"))
-        hostExecutaSetupUAU.AddServiceEndpoint(GetType(IExecutaSetupUAU), netNamedPipeBindingRegUauComp, "ExecutaSetupUAU")
+        hostExecutaSetupUAU.AddServiceEndpoint(GetType(IExecutaSetupUAU), netTcpBindingRegUauComp, "ExecutaSetupUAU")
         Dim smbExecutaSetupUAU As ServiceModel.Description.ServiceDebugBehavior = hostExecutaSetupUAU.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbExecutaSetupUAU Is Nothing Then
             smbExecutaSetupUAU = New ServiceModel.Description.ServiceDebugBehavior()
@@ -86,7 +86,7 @@ Public Class GerModulosSvc
 
         'Interface para manipulação da inicialização dos serviços windows
         Dim GerServiconWind As New ServiceHost(GetType(GerenciarServicosWindows), New System.Uri("net.tcp://localhost:8735/GerModulosSvc/"))
-        GerServiconWind.AddServiceEndpoint(GetType(IGerenciarServicosWindows), netNamedPipeBindingRegUauComp, "GerServicoWindows")
+        GerServiconWind.AddServiceEndpoint(GetType(IGerenciarServicosWindows), netTcpBindingRegUauComp, "GerServicoWindows")
         Dim smbGerServiconWind As ServiceModel.Description.ServiceDebugBehavior = GerServiconWind.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbGerServiconWind Is Nothing Then
             smbGerServiconWind = New ServiceModel.Description.ServiceDebugBehavior()
