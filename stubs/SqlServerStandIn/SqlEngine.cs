@@ -449,7 +449,7 @@ namespace SqlServerStandIn
                     while (reader.Read())
                     {
                         bool text = reader.GetString(2).Contains("CHAR") || reader.GetString(2).Contains("TEXT");
-                        rows.Add(new object[] { reader.GetInt64(0), reader.GetString(1), text ? new byte[] { 0x09, 0x04, 0xD0, 0x00, 0x34 } : null,
+                        rows.Add(new object[] { reader.GetInt64(0), reader.GetString(1), text ? TokenWriter.Collation : null,
                             text ? "SQL_Latin1_General_CP1_CI_AS" : null });
                     }
             }

@@ -151,7 +151,7 @@ namespace SqlServerStandIn
             string database = dbLength > 0 ? Encoding.Unicode.GetString(m, dbOffset, dbLength * 2) : "master";
             _session = _engine.Open();
             output.EnvChange(1, database, "master");
-            output.EnvChangeBytes(7, new byte[] { 0x09, 0x04, 0xD0, 0x00, 0x34 }, new byte[0]);
+            output.EnvChangeBytes(7, TokenWriter.Collation, new byte[0]);
             output.EnvChange(2, "us_english", "");
             output.LoginAck();
             if (requested >= 512 && requested <= 32767) _packetSize = requested;

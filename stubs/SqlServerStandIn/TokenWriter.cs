@@ -26,7 +26,7 @@ namespace SqlServerStandIn
 
     internal sealed class TokenWriter
     {
-        private static readonly byte[] Collation = { 0x09, 0x04, 0xD0, 0x00, 0x34 };
+        internal static readonly byte[] Collation = { 0x09, 0x04, 0xD0, 0x00, 0x34 };
         private readonly MemoryStream _ms = new MemoryStream();
 
         public byte[] ToArray() { return _ms.ToArray(); }
