@@ -34,7 +34,7 @@ namespace SqlServerStandIn
             Console.WriteLine("listening on 127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port);
             AppDomain.CurrentDomain.ProcessExit += (s, e) =>
             {
-                if (temporary) foreach (var f in new[] { database, database + "-wal", database + "-shm" }) try { File.Delete(f); } catch (IOException) { }
+                if (temporary) foreach (var file in new[] { database, database + "-wal", database + "-shm" }) try { File.Delete(file); } catch (IOException) { }
             };
             while (true)
             {

@@ -22,54 +22,54 @@ namespace SqlServerStandIn
 
     internal sealed class TdsReader
     {
-        private readonly byte[] _m;
+        private readonly byte[] _message;
         public int Position;
 
         public TdsReader(byte[] message, int position)
         {
-            _m = message;
+            _message = message;
             Position = position;
         }
 
-        public byte Byte() { return _m[Position++]; }
-        public int UInt16() { int v = BitConverter.ToUInt16(_m, Position); Position += 2; return v; }
-        public int Int32() { int v = BitConverter.ToInt32(_m, Position); Position += 4; return v; }
-        public byte[] Bytes(int n) { var b = new byte[n]; Buffer.BlockCopy(_m, Position, b, 0, n); Position += n; return b; }
-        public string Unicode(int chars) { string s = Encoding.Unicode.GetString(_m, Position, chars * 2); Position += chars * 2; return s; }
+        public byte Byte() { return _message[Position++]; }
+        public int UInt16() { int value = BitConverter.ToUInt16(_message, Position); Position += 2; return value; }
+        public int Int32() { int value = BitConverter.ToInt32(_message, Position); Position += 4; return value; }
+        public byte[] Bytes(int count) { var bytes = new byte[count]; Buffer.BlockCopy(_message, Position, bytes, 0, count); Position += count; return bytes; }
+        public string Unicode(int chars) { string text = Encoding.Unicode.GetString(_message, Position, chars * 2); Position += chars * 2; return text; }
 
         public RpcParameter Parameter()
         {
-            var p = new RpcParameter();
-            p.Name = Unicode(Byte());
-            p.Output = (Byte() & 0x01) != 0;
-            p.Type = Byte();
-            p.Value = Value(TypeInfo(p.Type), false);
-            return p;
+            var parameter = new RpcParameter();
+            parameter.Name = Unicode(Byte());
+            parameter.Output = (Byte() & 0x01) != 0;
+            parameter.Type = Byte();
+            parameter.Value = Value(TypeInfo(parameter.Type), false);
+            return parameter;
         }
 
         /// <summary>The TYPE_INFO that follows a type's byte (the collation of text is skipped).</summary>
         public TdsType TypeInfo(byte type)
         {
-            var t = new TdsType { Type = type };
+            var info = new TdsType { Type = type };
             switch (type)
             {
                 case 0x26: case 0x68: case 0x6D: case 0x6E: case 0x6F: case 0x24: // INTN, BITN, FLTN, MONEYN, DATETIMN, GUID
-                    t.Length = Byte(); break;
-                case 0x6A: case 0x6C: t.Length = Byte(); Byte(); t.Scale = Byte(); break; // DECIMALN, NUMERICN: length, precision, scale
+                    info.Length = Byte(); break;
+                case 0x6A: case 0x6C: info.Length = Byte(); Byte(); info.Scale = Byte(); break; // DECIMALN, NUMERICN: length, precision, scale
                 case 0x28: break; // DATEN
-                case 0x2A: t.Scale = Byte(); break; // DATETIME2N
-                case 0xE7: case 0xEF: case 0xA7: case 0xAF: t.Length = UInt16(); Bytes(5); break; // NVARCHAR, NCHAR, VARCHAR, CHAR
-                case 0xA5: case 0xAD: t.Length = UInt16(); break; // VARBINARY, BINARY
-                case 0x63: case 0x23: case 0x22: t.Length = Int32(); if (type != 0x22) Bytes(5); break; // NTEXT, TEXT, IMAGE
+                case 0x2A: info.Scale = Byte(); break; // DATETIME2N
+                case 0xE7: case 0xEF: case 0xA7: case 0xAF: info.Length = UInt16(); Bytes(5); break; // NVARCHAR, NCHAR, VARCHAR, CHAR
+                case 0xA5: case 0xAD: info.Length = UInt16(); break; // VARBINARY, BINARY
+                case 0x63: case 0x23: case 0x22: info.Length = Int32(); if (type != 0x22) Bytes(5); break; // NTEXT, TEXT, IMAGE
                 default: throw new NotSupportedException("TDS type 0x" + type.ToString("X2") + " is not supported.");
             }
-            return t;
+            return info;
         }
 
         /// <summary>A value of the type: as an RPC parameter's, or in a ROW token (where text, ntext and image come after a text pointer).</summary>
-        public object Value(TdsType t, bool inRow)
+        public object Value(TdsType info, bool inRow)
         {
-            byte type = t.Type;
+            byte type = info.Type;
             switch (type)
             {
                 case 0x26: // INTN
@@ -77,9 +77,9 @@ namespace SqlServerStandIn
                     int len = Byte();
                     if (len == 0) return DBNull.Value;
                     if (len == 1) return (long)Byte();
-                    if (len == 2) { long v = BitConverter.ToInt16(_m, Position); Position += 2; return v; }
+                    if (len == 2) { long shortValue = BitConverter.ToInt16(_message, Position); Position += 2; return shortValue; }
                     if (len == 4) return (long)Int32();
-                    long l = BitConverter.ToInt64(_m, Position); Position += 8; return l;
+                    long longValue = BitConverter.ToInt64(_message, Position); Position += 8; return longValue;
                 }
                 case 0x68: // BITN
                 {
@@ -90,8 +90,8 @@ namespace SqlServerStandIn
                 {
                     int len = Byte();
                     if (len == 0) return DBNull.Value;
-                    if (len == 4) { double f = BitConverter.ToSingle(_m, Position); Position += 4; return f; }
-                    double d = BitConverter.ToDouble(_m, Position); Position += 8; return d;
+                    if (len == 4) { double singleValue = BitConverter.ToSingle(_message, Position); Position += 4; return singleValue; }
+                    double doubleValue = BitConverter.ToDouble(_message, Position); Position += 8; return doubleValue;
                 }
                 case 0x6E: // MONEYN
                 {
@@ -110,8 +110,8 @@ namespace SqlServerStandIn
                         int days = UInt16(), minutes = UInt16();
                         return SqlValues.FormatDate(new DateTime(1900, 1, 1).AddDays(days).AddMinutes(minutes));
                     }
-                    int d = Int32(); uint ticks = (uint)Int32();
-                    return SqlValues.FormatDate(new DateTime(1900, 1, 1).AddDays(d).AddMilliseconds(Math.Round(ticks * 10 / 3.0)));
+                    int daysSince1900 = Int32(); uint ticks = (uint)Int32();
+                    return SqlValues.FormatDate(new DateTime(1900, 1, 1).AddDays(daysSince1900).AddMilliseconds(Math.Round(ticks * 10 / 3.0)));
                 }
                 case 0x6A: case 0x6C: // DECIMALN, NUMERICN
                 {
@@ -119,11 +119,11 @@ namespace SqlServerStandIn
                     if (len == 0) return DBNull.Value;
                     bool positive = Byte() == 1;
                     var mag = new byte[17];
-                    Buffer.BlockCopy(_m, Position, mag, 0, len - 1); Position += len - 1;
+                    Buffer.BlockCopy(_message, Position, mag, 0, len - 1); Position += len - 1;
                     var big = new System.Numerics.BigInteger(mag);
-                    decimal v = (decimal)big;
-                    for (int i = 0; i < t.Scale; i++) v /= 10;
-                    return (double)(positive ? v : -v);
+                    decimal value = (decimal)big;
+                    for (int i = 0; i < info.Scale; i++) value /= 10;
+                    return (double)(positive ? value : -value);
                 }
                 case 0x24: // GUID
                 {
@@ -134,7 +134,7 @@ namespace SqlServerStandIn
                 {
                     int len = Byte();
                     if (len == 0) return DBNull.Value;
-                    int days = _m[Position] | (_m[Position + 1] << 8) | (_m[Position + 2] << 16); Position += 3;
+                    int days = _message[Position] | (_message[Position + 1] << 8) | (_message[Position + 2] << 16); Position += 3;
                     return SqlValues.FormatDate(new DateTime(1, 1, 1).AddDays(days));
                 }
                 case 0x2A: // DATETIME2N
@@ -143,22 +143,22 @@ namespace SqlServerStandIn
                     if (len == 0) return DBNull.Value;
                     int timeLen = len - 3;
                     long time = 0;
-                    for (int i = 0; i < timeLen; i++) time |= (long)_m[Position + i] << (8 * i);
+                    for (int i = 0; i < timeLen; i++) time |= (long)_message[Position + i] << (8 * i);
                     Position += timeLen;
-                    int days = _m[Position] | (_m[Position + 1] << 8) | (_m[Position + 2] << 16); Position += 3;
-                    for (int i = t.Scale; i < 7; i++) time *= 10;
+                    int days = _message[Position] | (_message[Position + 1] << 8) | (_message[Position + 2] << 16); Position += 3;
+                    for (int i = info.Scale; i < 7; i++) time *= 10;
                     return SqlValues.FormatDate(new DateTime(1, 1, 1).AddDays(days).AddTicks(time));
                 }
                 case 0xE7: case 0xEF: case 0xA7: case 0xAF: // NVARCHAR, NCHAR, VARCHAR, CHAR
                 {
                     bool unicode = type == 0xE7 || type == 0xEF;
-                    byte[] data = t.Length == 0xFFFF ? Plp() : Short();
+                    byte[] data = info.Length == 0xFFFF ? Plp() : Short();
                     if (data == null) return DBNull.Value;
                     return unicode ? Encoding.Unicode.GetString(data) : Encoding.GetEncoding(1252).GetString(data);
                 }
                 case 0xA5: case 0xAD: // VARBINARY, BINARY
                 {
-                    byte[] data = t.Length == 0xFFFF ? Plp() : Short();
+                    byte[] data = info.Length == 0xFFFF ? Plp() : Short();
                     return data == null ? (object)DBNull.Value : data;
                 }
                 default: // NTEXT, TEXT, IMAGE
@@ -186,14 +186,14 @@ namespace SqlServerStandIn
 
         private byte[] Plp()
         {
-            long total = BitConverter.ToInt64(_m, Position); Position += 8;
+            long total = BitConverter.ToInt64(_message, Position); Position += 8;
             if (total == -1) return null;
             var ms = new System.IO.MemoryStream();
             while (true)
             {
                 int chunk = Int32();
                 if (chunk == 0) break;
-                ms.Write(_m, Position, chunk); Position += chunk;
+                ms.Write(_message, Position, chunk); Position += chunk;
             }
             return ms.ToArray();
         }

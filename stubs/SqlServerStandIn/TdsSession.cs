@@ -92,9 +92,9 @@ namespace SqlServerStandIn
             int read = 0;
             while (read < count)
             {
-                int n = _stream.Read(buffer, read, count - read);
-                if (n <= 0) return false;
-                read += n;
+                int received = _stream.Read(buffer, read, count - read);
+                if (received <= 0) return false;
+                read += received;
             }
             return true;
         }
@@ -105,17 +105,17 @@ namespace SqlServerStandIn
             byte packetId = 1;
             do
             {
-                int n = Math.Min(max, data.Length - offset);
-                bool last = offset + n >= data.Length;
-                var packet = new byte[n + 8];
+                int length = Math.Min(max, data.Length - offset);
+                bool last = offset + length >= data.Length;
+                var packet = new byte[length + 8];
                 packet[0] = type;
                 packet[1] = (byte)(last ? 1 : 0);
-                packet[2] = (byte)((n + 8) >> 8);
-                packet[3] = (byte)(n + 8);
+                packet[2] = (byte)((length + 8) >> 8);
+                packet[3] = (byte)(length + 8);
                 packet[6] = packetId++;
-                Buffer.BlockCopy(data, offset, packet, 8, n);
+                Buffer.BlockCopy(data, offset, packet, 8, length);
                 _stream.Write(packet, 0, packet.Length);
-                offset += n;
+                offset += length;
             } while (offset < data.Length);
         }
 
@@ -132,23 +132,23 @@ namespace SqlServerStandIn
             };
             var ms = new MemoryStream();
             int offset = options.Count * 5 + 1;
-            foreach (var o in options)
+            foreach (var option in options)
             {
-                ms.WriteByte(o.Key);
+                ms.WriteByte(option.Key);
                 ms.WriteByte((byte)(offset >> 8)); ms.WriteByte((byte)offset);
-                ms.WriteByte((byte)(o.Value.Length >> 8)); ms.WriteByte((byte)o.Value.Length);
-                offset += o.Value.Length;
+                ms.WriteByte((byte)(option.Value.Length >> 8)); ms.WriteByte((byte)option.Value.Length);
+                offset += option.Value.Length;
             }
             ms.WriteByte(0xFF);
-            foreach (var o in options) ms.Write(o.Value, 0, o.Value.Length);
+            foreach (var option in options) ms.Write(option.Value, 0, option.Value.Length);
             Send(0x04, ms.ToArray());
         }
 
-        private void Login(byte[] m, TokenWriter output)
+        private void Login(byte[] message, TokenWriter output)
         {
-            int requested = BitConverter.ToInt32(m, 8);
-            int dbOffset = BitConverter.ToUInt16(m, 68), dbLength = BitConverter.ToUInt16(m, 70);
-            string database = dbLength > 0 ? Encoding.Unicode.GetString(m, dbOffset, dbLength * 2) : "master";
+            int requested = BitConverter.ToInt32(message, 8);
+            int dbOffset = BitConverter.ToUInt16(message, 68), dbLength = BitConverter.ToUInt16(message, 70);
+            string database = dbLength > 0 ? Encoding.Unicode.GetString(message, dbOffset, dbLength * 2) : "master";
             _session = _engine.Open();
             output.EnvChange(1, database, "master");
             output.EnvChangeBytes(7, TokenWriter.Collation, new byte[0]);
@@ -159,22 +159,22 @@ namespace SqlServerStandIn
             output.Done(0, 0, 0);
         }
 
-        private static int SkipAllHeaders(byte[] m)
+        private static int SkipAllHeaders(byte[] message)
         {
-            return m.Length >= 4 ? BitConverter.ToInt32(m, 0) : 0;
+            return message.Length >= 4 ? BitConverter.ToInt32(message, 0) : 0;
         }
 
-        private void Batch(byte[] m, TokenWriter output)
+        private void Batch(byte[] message, TokenWriter output)
         {
-            int start = SkipAllHeaders(m);
-            string sql = Encoding.Unicode.GetString(m, start, m.Length - start);
+            int start = SkipAllHeaders(message);
+            string sql = Encoding.Unicode.GetString(message, start, message.Length - start);
             _session.ExecuteBatch(sql, new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase), output, false);
         }
 
-        private void TransactionManager(byte[] m, TokenWriter output)
+        private void TransactionManager(byte[] message, TokenWriter output)
         {
-            int p = SkipAllHeaders(m);
-            int request = BitConverter.ToUInt16(m, p);
+            int position = SkipAllHeaders(message);
+            int request = BitConverter.ToUInt16(message, position);
             try
             {
                 switch (request)
@@ -195,46 +195,46 @@ namespace SqlServerStandIn
         }
 
         /// <summary>A bulk load: COLMETADATA (the columns the client sends, named as the table's), ROW tokens and DONE.</summary>
-        private void BulkLoad(byte[] m, TokenWriter output)
+        private void BulkLoad(byte[] message, TokenWriter output)
         {
-            var r = new TdsReader(m, 0);
+            var reader = new TdsReader(message, 0);
             var names = new List<string>();
             var types = new List<TdsType>();
             var rows = new List<object[]>();
-            while (r.Position < m.Length)
+            while (reader.Position < message.Length)
             {
-                byte token = r.Byte();
+                byte token = reader.Byte();
                 if (token == 0x81)
-                    for (int i = r.UInt16(); i > 0; i--)
+                    for (int i = reader.UInt16(); i > 0; i--)
                     {
-                        r.Int32(); r.UInt16(); // user type, flags
-                        var type = r.TypeInfo(r.Byte());
-                        if (type.Type == 0x23 || type.Type == 0x63 || type.Type == 0x22) r.Unicode(r.UInt16()); // text, ntext, image: the table's name
+                        reader.Int32(); reader.UInt16(); // user type, flags
+                        var type = reader.TypeInfo(reader.Byte());
+                        if (type.Type == 0x23 || type.Type == 0x63 || type.Type == 0x22) reader.Unicode(reader.UInt16()); // text, ntext, image: the table's name
                         types.Add(type);
-                        names.Add(r.Unicode(r.Byte()));
+                        names.Add(reader.Unicode(reader.Byte()));
                     }
-                else if (token == 0xD1) rows.Add(types.Select(t => r.Value(t, true)).ToArray());
+                else if (token == 0xD1) rows.Add(types.Select(t => reader.Value(t, true)).ToArray());
                 else if (token == 0xFD) break;
                 else throw new NotSupportedException("Token 0x" + token.ToString("X2") + " is not expected in a bulk load.");
             }
             _session.BulkLoad(names, rows, output);
         }
 
-        private void Rpc(byte[] m, TokenWriter output)
+        private void Rpc(byte[] message, TokenWriter output)
         {
-            var r = new TdsReader(m, SkipAllHeaders(m));
+            var reader = new TdsReader(message, SkipAllHeaders(message));
             string name;
-            int nameLength = r.UInt16();
+            int nameLength = reader.UInt16();
             if (nameLength == 0xFFFF)
             {
-                int id = r.UInt16();
+                int id = reader.UInt16();
                 name = id == 10 ? "sp_executesql" : "sp_procid" + id;
             }
-            else name = r.Unicode(nameLength);
-            r.UInt16();
+            else name = reader.Unicode(nameLength);
+            reader.UInt16();
             var parameters = new List<RpcParameter>();
-            while (r.Position < m.Length && m[r.Position] != 0xFF && m[r.Position] != 0x80)
-                parameters.Add(r.Parameter());
+            while (reader.Position < message.Length && message[reader.Position] != 0xFF && message[reader.Position] != 0x80)
+                parameters.Add(reader.Parameter());
 
             string proc = name.Trim('[', ']');
             int dot = proc.LastIndexOf('.');
@@ -249,9 +249,9 @@ namespace SqlServerStandIn
                 for (int i = 2; i < parameters.Count; i++)
                     if (parameters[i].Output)
                     {
-                        object v;
-                        values.TryGetValue(parameters[i].Name, out v);
-                        output.ReturnValue(i, parameters[i], v);
+                        object value;
+                        values.TryGetValue(parameters[i].Name, out value);
+                        output.ReturnValue(i, parameters[i], value);
                     }
                 output.Done(0, 0, 0, 0xFE);
             }
