@@ -31,48 +31,48 @@ namespace SqlServerStandIn
 
         public byte[] ToArray() { return _ms.ToArray(); }
 
-        private void B(int v) { _ms.WriteByte((byte)v); }
-        private void U16(int v) { B(v); B(v >> 8); }
-        private void I32(int v) { U16(v); U16(v >> 16); }
-        private void I64(long v) { I32((int)v); I32((int)(v >> 32)); }
-        private void Raw(byte[] b) { _ms.Write(b, 0, b.Length); }
-        private void BVarChar(string s) { B(s.Length); Raw(Encoding.Unicode.GetBytes(s)); }
-        private void UsVarChar(string s) { U16(s.Length); Raw(Encoding.Unicode.GetBytes(s)); }
+        private void U8(int value) { _ms.WriteByte((byte)value); }
+        private void U16(int value) { U8(value); U8(value >> 8); }
+        private void I32(int value) { U16(value); U16(value >> 16); }
+        private void I64(long value) { I32((int)value); I32((int)(value >> 32)); }
+        private void Raw(byte[] bytes) { _ms.Write(bytes, 0, bytes.Length); }
+        private void BVarChar(string text) { U8(text.Length); Raw(Encoding.Unicode.GetBytes(text)); }
+        private void UsVarChar(string text) { U16(text.Length); Raw(Encoding.Unicode.GetBytes(text)); }
 
         private void Token(byte token, Action<TokenWriter> body)
         {
             var inner = new TokenWriter();
             body(inner);
             byte[] data = inner.ToArray();
-            B(token); U16(data.Length); Raw(data);
+            U8(token); U16(data.Length); Raw(data);
         }
 
         public void LoginAck()
         {
             Token(0xAD, w =>
             {
-                w.B(1);
-                w.B(0x74); w.B(0x00); w.B(0x00); w.B(0x04);
+                w.U8(1);
+                w.U8(0x74); w.U8(0x00); w.U8(0x00); w.U8(0x04);
                 w.BVarChar("Microsoft SQL Server");
-                w.B(14); w.B(0); w.B(0x0C); w.B(0x1C);
+                w.U8(14); w.U8(0); w.U8(0x0C); w.U8(0x1C);
             });
         }
 
         public void EnvChange(int type, string newValue, string oldValue)
         {
-            Token(0xE3, w => { w.B(type); w.BVarChar(newValue); w.BVarChar(oldValue); });
+            Token(0xE3, w => { w.U8(type); w.BVarChar(newValue); w.BVarChar(oldValue); });
         }
 
         public void EnvChangeBytes(int type, byte[] newValue, byte[] oldValue)
         {
-            Token(0xE3, w => { w.B(type); w.B(newValue.Length); w.Raw(newValue); w.B(oldValue.Length); w.Raw(oldValue); });
+            Token(0xE3, w => { w.U8(type); w.U8(newValue.Length); w.Raw(newValue); w.U8(oldValue.Length); w.Raw(oldValue); });
         }
 
         public void Error(int number, string message, int severity, int state = 1)
         {
             Token(0xAA, w =>
             {
-                w.I32(number); w.B(state); w.B(severity);
+                w.I32(number); w.U8(state); w.U8(severity);
                 w.UsVarChar(message); w.BVarChar("SqlServerStandIn"); w.BVarChar(""); w.I32(1);
             });
         }
@@ -80,29 +80,29 @@ namespace SqlServerStandIn
         /// <summary>DONE (0xFD), DONEPROC (0xFE) or DONEINPROC (0xFF). Status: 0x01 more, 0x02 error, 0x10 count, 0x20 attention.</summary>
         public void Done(int status, int command, long rows, byte token = 0xFD)
         {
-            B(token); U16(status); U16(command); I64(rows);
+            U8(token); U16(status); U16(command); I64(rows);
         }
 
-        public void ReturnStatus(int value) { B(0x79); I32(value); }
+        public void ReturnStatus(int value) { U8(0x79); I32(value); }
 
-        public void ReturnValue(int ordinal, RpcParameter p, object value)
+        public void ReturnValue(int ordinal, RpcParameter parameter, object value)
         {
-            var column = SqlValues.ColumnFor(p.Name, value, p.Type);
-            B(0xAC); U16(ordinal); BVarChar(p.Name); B(0x01); I32(0); U16(0x0009);
+            var column = SqlValues.ColumnFor(parameter.Name, value, parameter.Type);
+            U8(0xAC); U16(ordinal); BVarChar(parameter.Name); U8(0x01); I32(0); U16(0x0009);
             TypeInfo(column);
             Value(column, value);
         }
 
         public void ColMetadata(IList<Column> columns)
         {
-            B(0x81); U16(columns.Count);
-            foreach (var c in columns)
+            U8(0x81); U16(columns.Count);
+            foreach (var column in columns)
             {
-                I32(0); U16(0x0009 | (c.Identity ? 0x0010 : 0));
-                TypeInfo(c);
+                I32(0); U16(0x0009 | (column.Identity ? 0x0010 : 0));
+                TypeInfo(column);
                 // SQL Server answers an expression with no alias with no name; SQLite names it by its text, which can outrun
                 // the name's one-byte length (a SQL Server name has at most 128 characters).
-                BVarChar(c.Name == null || c.Name.Length > 128 ? "" : c.Name);
+                BVarChar(column.Name == null || column.Name.Length > 128 ? "" : column.Name);
             }
         }
 
@@ -112,75 +112,75 @@ namespace SqlServerStandIn
             var tables = columns.Where(c => c.BaseTable != null).Select(c => c.BaseTable).Distinct(StringComparer.OrdinalIgnoreCase).ToList();
             Token(0xA4, w =>
             {
-                foreach (var t in tables) { w.B(2); w.UsVarChar("dbo"); w.UsVarChar(t); }
+                foreach (var name in tables) { w.U8(2); w.UsVarChar("dbo"); w.UsVarChar(name); }
             });
             Token(0xA5, w =>
             {
                 for (int i = 0; i < columns.Count; i++)
                 {
-                    var c = columns[i];
-                    int table = c.BaseTable == null ? 0 : tables.FindIndex(t => t.Equals(c.BaseTable, StringComparison.OrdinalIgnoreCase)) + 1;
-                    bool renamed = table > 0 && !string.Equals(c.BaseColumn, c.Name, StringComparison.Ordinal);
-                    w.B(i + 1); w.B(table); w.B((table == 0 ? 0x04 : 0) | (c.Key ? 0x08 : 0) | (renamed ? 0x20 : 0));
-                    if (renamed) w.BVarChar(c.BaseColumn);
+                    var column = columns[i];
+                    int table = column.BaseTable == null ? 0 : tables.FindIndex(t => t.Equals(column.BaseTable, StringComparison.OrdinalIgnoreCase)) + 1;
+                    bool renamed = table > 0 && !string.Equals(column.BaseColumn, column.Name, StringComparison.Ordinal);
+                    w.U8(i + 1); w.U8(table); w.U8((table == 0 ? 0x04 : 0) | (column.Key ? 0x08 : 0) | (renamed ? 0x20 : 0));
+                    if (renamed) w.BVarChar(column.BaseColumn);
                 }
             });
         }
 
-        private void TypeInfo(Column c)
+        private void TypeInfo(Column column)
         {
-            if (c.Declared != null && DeclaredTypeInfo(c)) return;
-            switch (c.Kind)
+            if (column.Declared != null && DeclaredTypeInfo(column)) return;
+            switch (column.Kind)
             {
-                case ColumnKind.Int: B(0x26); B(c.Length); break;
-                case ColumnKind.Bit: B(0x68); B(1); break;
-                case ColumnKind.Float: B(0x6D); B(8); break;
-                case ColumnKind.Decimal: B(0x6A); B(17); B(38); B(c.Scale); break;
-                case ColumnKind.DateTime: B(0x6F); B(8); break;
-                case ColumnKind.NVarChar: B(0xE7); U16(c.Max ? 0xFFFF : 8000); Raw(Collation); break;
-                case ColumnKind.VarBinary: B(0xA5); U16(c.Max ? 0xFFFF : 8000); break;
+                case ColumnKind.Int: U8(0x26); U8(column.Length); break;
+                case ColumnKind.Bit: U8(0x68); U8(1); break;
+                case ColumnKind.Float: U8(0x6D); U8(8); break;
+                case ColumnKind.Decimal: U8(0x6A); U8(17); U8(38); U8(column.Scale); break;
+                case ColumnKind.DateTime: U8(0x6F); U8(8); break;
+                case ColumnKind.NVarChar: U8(0xE7); U16(column.Max ? 0xFFFF : 8000); Raw(Collation); break;
+                case ColumnKind.VarBinary: U8(0xA5); U16(column.Max ? 0xFFFF : 8000); break;
             }
         }
 
         /// <summary>The TYPE_INFO SQL Server gives a column of the declared type (as a SqlBulkCopy reads it to send its rows in); false for a
         /// type it doesn't name.</summary>
-        private bool DeclaredTypeInfo(Column c)
+        private bool DeclaredTypeInfo(Column column)
         {
-            var m = Regex.Match(c.Declared, @"^\s*(\w+)\s*(?:\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?");
-            string type = m.Groups[1].Value.ToUpperInvariant().Replace("_REAL", ""); // NUMERIC_REAL: a numeric with REAL affinity in SQLite
+            var match = Regex.Match(column.Declared, @"^\s*(\w+)\s*(?:\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?");
+            string type = match.Groups[1].Value.ToUpperInvariant().Replace("_REAL", ""); // NUMERIC_REAL: a numeric with REAL affinity in SQLite
             // CREATE TABLE leaves the (MAX) of VARCHAR(MAX), NVARCHAR(MAX) and VARBINARY(MAX) out.
-            bool max = !m.Groups[2].Success && (type == "VARCHAR" || type == "NVARCHAR" || type == "VARBINARY") || m.Groups[2].Value.Equals("MAX", StringComparison.OrdinalIgnoreCase);
-            int n = m.Groups[2].Success && !max ? int.Parse(m.Groups[2].Value) : 1;
+            bool max = !match.Groups[2].Success && (type == "VARCHAR" || type == "NVARCHAR" || type == "VARBINARY") || match.Groups[2].Value.Equals("MAX", StringComparison.OrdinalIgnoreCase);
+            int length = match.Groups[2].Success && !max ? int.Parse(match.Groups[2].Value) : 1;
             switch (type)
             {
-                case "BIGINT": B(0x26); B(8); break;
-                case "INT": case "INTEGER": B(0x26); B(4); break;
-                case "SMALLINT": B(0x26); B(2); break;
-                case "TINYINT": B(0x26); B(1); break;
-                case "BIT": B(0x68); B(1); break;
-                case "FLOAT": B(0x6D); B(8); break;
-                case "REAL": B(0x6D); B(4); break;
-                case "MONEY": B(0x6E); B(8); break;
-                case "SMALLMONEY": B(0x6E); B(4); break;
+                case "BIGINT": U8(0x26); U8(8); break;
+                case "INT": case "INTEGER": U8(0x26); U8(4); break;
+                case "SMALLINT": U8(0x26); U8(2); break;
+                case "TINYINT": U8(0x26); U8(1); break;
+                case "BIT": U8(0x68); U8(1); break;
+                case "FLOAT": U8(0x6D); U8(8); break;
+                case "REAL": U8(0x6D); U8(4); break;
+                case "MONEY": U8(0x6E); U8(8); break;
+                case "SMALLMONEY": U8(0x6E); U8(4); break;
                 case "DECIMAL": case "NUMERIC":
                 {
                     // The length is that of the largest decimal, whatever the precision: SqlClient sends each decimal of a bulk load's rows in
                     // 17 bytes under the length it was given here.
-                    B(type == "DECIMAL" ? 0x6A : 0x6C); B(17);
-                    B(m.Groups[2].Success ? n : 18); B(m.Groups[3].Success ? int.Parse(m.Groups[3].Value) : 0);
+                    U8(type == "DECIMAL" ? 0x6A : 0x6C); U8(17);
+                    U8(match.Groups[2].Success ? length : 18); U8(match.Groups[3].Success ? int.Parse(match.Groups[3].Value) : 0);
                     break;
                 }
-                case "DATETIME": B(0x6F); B(8); break;
-                case "SMALLDATETIME": B(0x6F); B(4); break;
-                case "DATE": B(0x28); break;
-                case "DATETIME2": B(0x2A); B(m.Groups[2].Success ? n : 7); break;
-                case "VARCHAR": case "CHAR": B(type == "CHAR" ? 0xAF : 0xA7); U16(max ? 0xFFFF : n); Raw(Collation); break;
-                case "NVARCHAR": case "NCHAR": B(type == "NCHAR" ? 0xEF : 0xE7); U16(max ? 0xFFFF : 2 * n); Raw(Collation); break;
-                case "VARBINARY": case "BINARY": B(type == "BINARY" && !max ? 0xAD : 0xA5); U16(max ? 0xFFFF : n); break;
+                case "DATETIME": U8(0x6F); U8(8); break;
+                case "SMALLDATETIME": U8(0x6F); U8(4); break;
+                case "DATE": U8(0x28); break;
+                case "DATETIME2": U8(0x2A); U8(match.Groups[2].Success ? length : 7); break;
+                case "VARCHAR": case "CHAR": U8(type == "CHAR" ? 0xAF : 0xA7); U16(max ? 0xFFFF : length); Raw(Collation); break;
+                case "NVARCHAR": case "NCHAR": U8(type == "NCHAR" ? 0xEF : 0xE7); U16(max ? 0xFFFF : 2 * length); Raw(Collation); break;
+                case "VARBINARY": case "BINARY": U8(type == "BINARY" && !max ? 0xAD : 0xA5); U16(max ? 0xFFFF : length); break;
                 case "TEXT": case "NTEXT": case "IMAGE":
-                    B(type == "TEXT" ? 0x23 : type == "NTEXT" ? 0x63 : 0x22); I32(type == "NTEXT" ? 0x7FFFFFFE : 0x7FFFFFFF);
+                    U8(type == "TEXT" ? 0x23 : type == "NTEXT" ? 0x63 : 0x22); I32(type == "NTEXT" ? 0x7FFFFFFE : 0x7FFFFFFF);
                     if (type != "IMAGE") Raw(Collation);
-                    B(1); UsVarChar(c.BaseTable ?? ""); // the table's name, in one part
+                    U8(1); UsVarChar(column.BaseTable ?? ""); // the table's name, in one part
                     break;
                 default: return false;
             }
@@ -189,69 +189,69 @@ namespace SqlServerStandIn
 
         public void Row(IList<Column> columns, object[] values)
         {
-            B(0xD1);
+            U8(0xD1);
             for (int i = 0; i < columns.Count; i++) Value(columns[i], values[i]);
         }
 
-        private void Value(Column c, object v)
+        private void Value(Column column, object value)
         {
-            bool isNull = v == null || v is DBNull;
-            switch (c.Kind)
+            bool isNull = value == null || value is DBNull;
+            switch (column.Kind)
             {
                 case ColumnKind.Int:
-                    if (isNull) { B(0); break; }
-                    long l = Convert.ToInt64(v);
-                    B(c.Length);
-                    if (c.Length == 1) B((int)l); else if (c.Length == 2) U16((int)l); else if (c.Length == 4) I32((int)l); else I64(l);
+                    if (isNull) { U8(0); break; }
+                    long number = Convert.ToInt64(value);
+                    U8(column.Length);
+                    if (column.Length == 1) U8((int)number); else if (column.Length == 2) U16((int)number); else if (column.Length == 4) I32((int)number); else I64(number);
                     break;
                 case ColumnKind.Bit:
-                    if (isNull) { B(0); break; }
+                    if (isNull) { U8(0); break; }
                     // SQLite keeps a bit set from the text 'True'/'False' as that text: it is read as SQL Server converts it (1/0).
-                    B(1); B((v is string && bool.TryParse((string)v, out bool b) ? b : Convert.ToInt64(v) != 0) ? 1 : 0);
+                    U8(1); U8((value is string && bool.TryParse((string)value, out bool flag) ? flag : Convert.ToInt64(value) != 0) ? 1 : 0);
                     break;
                 case ColumnKind.Float:
-                    if (isNull) { B(0); break; }
-                    B(8); Raw(BitConverter.GetBytes(Convert.ToDouble(v, System.Globalization.CultureInfo.InvariantCulture)));
+                    if (isNull) { U8(0); break; }
+                    U8(8); Raw(BitConverter.GetBytes(Convert.ToDouble(value, System.Globalization.CultureInfo.InvariantCulture)));
                     break;
                 case ColumnKind.Decimal:
                 {
-                    if (isNull) { B(0); break; }
-                    decimal d = Math.Round(Convert.ToDecimal(v, System.Globalization.CultureInfo.InvariantCulture), c.Scale);
-                    bool positive = d >= 0;
-                    d = Math.Abs(d);
-                    for (int i = 0; i < c.Scale; i++) d *= 10;
-                    byte[] mag = new System.Numerics.BigInteger(decimal.Truncate(d)).ToByteArray();
-                    B(17); B(positive ? 1 : 0);
-                    var m = new byte[16];
-                    Buffer.BlockCopy(mag, 0, m, 0, Math.Min(16, mag.Length));
-                    Raw(m);
+                    if (isNull) { U8(0); break; }
+                    decimal decimalValue = Math.Round(Convert.ToDecimal(value, System.Globalization.CultureInfo.InvariantCulture), column.Scale);
+                    bool positive = decimalValue >= 0;
+                    decimalValue = Math.Abs(decimalValue);
+                    for (int i = 0; i < column.Scale; i++) decimalValue *= 10;
+                    byte[] magnitude = new System.Numerics.BigInteger(decimal.Truncate(decimalValue)).ToByteArray();
+                    U8(17); U8(positive ? 1 : 0);
+                    var padded = new byte[16];
+                    Buffer.BlockCopy(magnitude, 0, padded, 0, Math.Min(16, magnitude.Length));
+                    Raw(padded);
                     break;
                 }
                 case ColumnKind.DateTime:
                 {
-                    if (isNull) { B(0); break; }
-                    DateTime t = SqlValues.ParseDate(v).Value;
+                    if (isNull) { U8(0); break; }
+                    DateTime date = SqlValues.ParseDate(value).Value;
                     var origin = new DateTime(1900, 1, 1);
-                    int days = (int)Math.Floor((t.Date - origin).TotalDays);
-                    uint ticks = (uint)Math.Round((t - t.Date).TotalMilliseconds * 0.3);
-                    B(8); I32(days); I32((int)ticks);
+                    int days = (int)Math.Floor((date.Date - origin).TotalDays);
+                    uint ticks = (uint)Math.Round((date - date.Date).TotalMilliseconds * 0.3);
+                    U8(8); I32(days); I32((int)ticks);
                     break;
                 }
                 case ColumnKind.NVarChar:
                 {
-                    byte[] data = isNull ? null : Encoding.Unicode.GetBytes(SqlValues.ToText(v));
-                    Bytes(c, data);
+                    byte[] data = isNull ? null : Encoding.Unicode.GetBytes(SqlValues.ToText(value));
+                    Bytes(column, data);
                     break;
                 }
                 case ColumnKind.VarBinary:
-                    Bytes(c, isNull ? null : v as byte[] ?? Encoding.UTF8.GetBytes(SqlValues.ToText(v)));
+                    Bytes(column, isNull ? null : value as byte[] ?? Encoding.UTF8.GetBytes(SqlValues.ToText(value)));
                     break;
             }
         }
 
-        private void Bytes(Column c, byte[] data)
+        private void Bytes(Column column, byte[] data)
         {
-            if (!c.Max)
+            if (!column.Max)
             {
                 if (data == null) U16(0xFFFF); else { U16(data.Length); Raw(data); }
                 return;
