@@ -15,7 +15,7 @@ namespace SqlServerStandIn
         public SqlEngine(string path)
         {
             _connectionString = new SqliteConnectionStringBuilder { DataSource = path, Pooling = false, DefaultTimeout = 60 }.ToString();
-            using (var s = Open()) s.Run("PRAGMA journal_mode=WAL");
+            using (var session = Open()) session.Run("PRAGMA journal_mode=WAL");
         }
 
         public SqlSession Open() { return new SqlSession(_connectionString); }
@@ -24,14 +24,14 @@ namespace SqlServerStandIn
         public void LoadSchema(string script)
         {
             TableFunctions.DefineAll(script);
-            using (var s = Open())
+            using (var session = Open())
             {
                 foreach (string batch in Regex.Split(script, @"^\s*GO\s*;?\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))
                 {
                     if (batch.Trim().Length == 0) continue;
                     var vars = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
-                    if (!s.ExecuteBatch(batch, vars, new TokenWriter(), false) && s.LastError.IndexOf("already", StringComparison.OrdinalIgnoreCase) < 0)
-                        Console.Error.WriteLine("schema: " + s.LastError);
+                    if (!session.ExecuteBatch(batch, vars, new TokenWriter(), false) && session.LastError.IndexOf("already", StringComparison.OrdinalIgnoreCase) < 0)
+                        Console.Error.WriteLine("schema: " + session.LastError);
                 }
             }
         }
@@ -126,9 +126,9 @@ namespace SqlServerStandIn
             }
             catch (Exception ex)
             {
-                var e = Map(ex);
-                LastError = e.Message;
-                output.Error(e.Number, e.Message, e.Number == 2812 ? 16 : e.Number == 1205 ? 13 : 16);
+                var error = Map(ex);
+                LastError = error.Message;
+                output.Error(error.Number, error.Message, error.Number == 2812 ? 16 : error.Number == 1205 ? 13 : 16);
                 output.Done(0x02, 0, 0, done);
                 return false;
             }
@@ -137,14 +137,14 @@ namespace SqlServerStandIn
         /// <summary>Runs the statement at index i, or the IF ... [ELSE ...] or BEGIN ... END block that starts there; skip only steps over it.</summary>
         private void Run(List<List<SqlToken>> statements, ref int i, Dictionary<string, object> vars, TokenWriter output, byte done, bool skip)
         {
-            var s = statements[i++];
-            if (s[0].Is("IF"))
+            var statement = statements[i++];
+            if (statement[0].Is("IF"))
             {
                 bool condition = false;
                 if (!skip)
                 {
                     var test = SqlRewriter.Tokenize("CASE WHEN");
-                    test.AddRange(s.Skip(1));
+                    test.AddRange(statement.Skip(1));
                     test.AddRange(SqlRewriter.Tokenize("THEN 1 ELSE 0 END"));
                     condition = Convert.ToInt64(Evaluate(test, vars)) == 1;
                 }
@@ -156,36 +156,36 @@ namespace SqlServerStandIn
                 }
                 return;
             }
-            if (s[0].Is("BEGIN") && !(s.Count > 1 && (s[1].Is("TRAN") || s[1].Is("TRANSACTION"))))
+            if (statement[0].Is("BEGIN") && !(statement.Count > 1 && (statement[1].Is("TRAN") || statement[1].Is("TRANSACTION"))))
             {
                 while (i < statements.Count && !statements[i][0].Is("END")) Run(statements, ref i, vars, output, done, skip);
                 i++;
                 return;
             }
-            if (!skip) Execute(s, vars, output, done);
+            if (!skip) Execute(statement, vars, output, done);
         }
 
         private static SqlServerError Map(Exception ex)
         {
             var known = ex as SqlServerError;
             if (known != null) return known;
-            string m = ex.Message;
-            Match x;
-            if ((x = Regex.Match(m, @"no such table: ([\w#$.]+)")).Success) return new SqlServerError(208, "Invalid object name '" + x.Groups[1].Value + "'.");
-            if ((x = Regex.Match(m, @"no such column: ([\w#$.]+)")).Success) return new SqlServerError(207, "Invalid column name '" + x.Groups[1].Value + "'.");
-            if ((x = Regex.Match(m, @"no such function: ([\w#$.]+)")).Success)
-                return new SqlServerError(4121, "Cannot find either column \"dbo\" or the user-defined function or aggregate \"dbo." + x.Groups[1].Value + "\", or the name is ambiguous.");
-            if ((x = Regex.Match(m, @"no such table-valued function: ([\w#$.]+)")).Success) return new SqlServerError(208, "Invalid object name 'dbo." + x.Groups[1].Value + "'.");
-            if ((x = Regex.Match(m, @"ambiguous column name: ([\w#$.]+)")).Success) return new SqlServerError(209, "Ambiguous column name '" + x.Groups[1].Value + "'.");
-            if ((x = Regex.Match(m, @"UNIQUE constraint failed: (\w+)\.")).Success)
-                return new SqlServerError(2627, "Violation of PRIMARY KEY constraint 'PK_" + x.Groups[1].Value + "'. Cannot insert duplicate key in object 'dbo." + x.Groups[1].Value + "'.");
-            if ((x = Regex.Match(m, @"NOT NULL constraint failed: (\w+)\.(\w+)")).Success)
-                return new SqlServerError(515, "Cannot insert the value NULL into column '" + x.Groups[2].Value + "', table 'dbo." + x.Groups[1].Value + "'; column does not allow nulls. INSERT fails.");
-            if (m.Contains("FOREIGN KEY constraint failed")) return new SqlServerError(547, "The statement conflicted with the FOREIGN KEY constraint.");
-            if ((x = Regex.Match(m, @"table (\S+) already exists")).Success) return new SqlServerError(2714, "There is already an object named '" + x.Groups[1].Value.Trim('"') + "' in the database.");
-            if ((x = Regex.Match(m, "near \"([^\"]*)\": syntax error")).Success) return new SqlServerError(102, "Incorrect syntax near '" + x.Groups[1].Value + "'.");
-            if (m.Contains("database is locked")) return new SqlServerError(1222, "Lock request time out period exceeded.");
-            return new SqlServerError(50000, m);
+            string message = ex.Message;
+            Match match;
+            if ((match = Regex.Match(message, @"no such table: ([\w#$.]+)")).Success) return new SqlServerError(208, "Invalid object name '" + match.Groups[1].Value + "'.");
+            if ((match = Regex.Match(message, @"no such column: ([\w#$.]+)")).Success) return new SqlServerError(207, "Invalid column name '" + match.Groups[1].Value + "'.");
+            if ((match = Regex.Match(message, @"no such function: ([\w#$.]+)")).Success)
+                return new SqlServerError(4121, "Cannot find either column \"dbo\" or the user-defined function or aggregate \"dbo." + match.Groups[1].Value + "\", or the name is ambiguous.");
+            if ((match = Regex.Match(message, @"no such table-valued function: ([\w#$.]+)")).Success) return new SqlServerError(208, "Invalid object name 'dbo." + match.Groups[1].Value + "'.");
+            if ((match = Regex.Match(message, @"ambiguous column name: ([\w#$.]+)")).Success) return new SqlServerError(209, "Ambiguous column name '" + match.Groups[1].Value + "'.");
+            if ((match = Regex.Match(message, @"UNIQUE constraint failed: (\w+)\.")).Success)
+                return new SqlServerError(2627, "Violation of PRIMARY KEY constraint 'PK_" + match.Groups[1].Value + "'. Cannot insert duplicate key in object 'dbo." + match.Groups[1].Value + "'.");
+            if ((match = Regex.Match(message, @"NOT NULL constraint failed: (\w+)\.(\w+)")).Success)
+                return new SqlServerError(515, "Cannot insert the value NULL into column '" + match.Groups[2].Value + "', table 'dbo." + match.Groups[1].Value + "'; column does not allow nulls. INSERT fails.");
+            if (message.Contains("FOREIGN KEY constraint failed")) return new SqlServerError(547, "The statement conflicted with the FOREIGN KEY constraint.");
+            if ((match = Regex.Match(message, @"table (\S+) already exists")).Success) return new SqlServerError(2714, "There is already an object named '" + match.Groups[1].Value.Trim('"') + "' in the database.");
+            if ((match = Regex.Match(message, "near \"([^\"]*)\": syntax error")).Success) return new SqlServerError(102, "Incorrect syntax near '" + match.Groups[1].Value + "'.");
+            if (message.Contains("database is locked")) return new SqlServerError(1222, "Lock request time out period exceeded.");
+            return new SqlServerError(50000, message);
         }
 
         private object Evaluate(List<SqlToken> expression, Dictionary<string, object> vars)
@@ -199,7 +199,7 @@ namespace SqlServerStandIn
         private SqliteCommand Command(List<SqlToken> statement, Dictionary<string, object> vars)
         {
             var cmd = _db.CreateCommand();
-            Func<string, object> variable = name => { object v; return vars.TryGetValue(name, out v) ? v : null; };
+            Func<string, object> variable = name => { object value; return vars.TryGetValue(name, out value) ? value : null; };
             // A PIVOT groups by the columns of its source that it doesn't turn, which the source's query names.
             Func<List<SqlToken>, List<string>> pivot = statement.Any(t => t.Is("PIVOT")) ? q => Columns(q, vars) : (Func<List<SqlToken>, List<string>>)null;
             cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst, pivot);
@@ -220,10 +220,10 @@ namespace SqlServerStandIn
                     }
             foreach (var name in statement.Where(t => t.Kind == TokenKind.Variable).Select(t => t.Text).Distinct(StringComparer.OrdinalIgnoreCase))
             {
-                object v;
-                if (!vars.TryGetValue(name, out v)) { cmd.Dispose(); throw new SqlServerError(137, "Must declare the scalar variable \"" + name + "\"."); }
+                object value;
+                if (!vars.TryGetValue(name, out value)) { cmd.Dispose(); throw new SqlServerError(137, "Must declare the scalar variable \"" + name + "\"."); }
                 foreach (var variant in new[] { name }.Concat(statement.Where(t => t.Kind == TokenKind.Variable && t.Text != name && t.Text.Equals(name, StringComparison.OrdinalIgnoreCase)).Select(t => t.Text)).Distinct())
-                    if (!cmd.Parameters.Contains(variant)) cmd.Parameters.AddWithValue(variant, SqlValues.ToSqlite(v));
+                    if (!cmd.Parameters.Contains(variant)) cmd.Parameters.AddWithValue(variant, SqlValues.ToSqlite(value));
             }
             return cmd;
         }
@@ -245,11 +245,11 @@ namespace SqlServerStandIn
         /// subquery's) is taken for NULL.</summary>
         private List<string> Columns(List<SqlToken> query, Dictionary<string, object> vars)
         {
-            var q = SqlRewriter.Tokenize("SELECT TOP 0 * FROM (").Concat(query).Concat(SqlRewriter.Tokenize(") AS __q")).ToList();
+            var wrapped = SqlRewriter.Tokenize("SELECT TOP 0 * FROM (").Concat(query).Concat(SqlRewriter.Tokenize(") AS __q")).ToList();
             for (int tries = 0; tries < 100; tries++)
                 try
                 {
-                    using (var cmd = Command(q, vars))
+                    using (var cmd = Command(wrapped, vars))
                     using (var reader = cmd.ExecuteReader())
                         return Enumerable.Range(0, reader.FieldCount).Select(reader.GetName).ToList();
                 }
@@ -257,12 +257,12 @@ namespace SqlServerStandIn
                 {
                     var name = e.Message.Substring(33).TrimEnd('.', '\'').Split('.');
                     bool found = false;
-                    for (int i = 0; i < q.Count; i++)
-                        if (q[i].Text.Equals(name[name.Length - 1], StringComparison.OrdinalIgnoreCase) && (i == 0 || !q[i - 1].IsSymbol(".") ? name.Length == 1 && !(i + 1 < q.Count && q[i + 1].IsSymbol("."))
-                            : name.Length == 2 && q[i - 2].Text.Equals(name[0], StringComparison.OrdinalIgnoreCase)))
+                    for (int i = 0; i < wrapped.Count; i++)
+                        if (wrapped[i].Text.Equals(name[name.Length - 1], StringComparison.OrdinalIgnoreCase) && (i == 0 || !wrapped[i - 1].IsSymbol(".") ? name.Length == 1 && !(i + 1 < wrapped.Count && wrapped[i + 1].IsSymbol("."))
+                            : name.Length == 2 && wrapped[i - 2].Text.Equals(name[0], StringComparison.OrdinalIgnoreCase)))
                         {
-                            if (name.Length == 2) { q.RemoveRange(i - 2, 2); i -= 2; }
-                            q[i] = new SqlToken(TokenKind.Word, "NULL");
+                            if (name.Length == 2) { wrapped.RemoveRange(i - 2, 2); i -= 2; }
+                            wrapped[i] = new SqlToken(TokenKind.Word, "NULL");
                             found = true;
                         }
                     if (!found) break;
@@ -270,27 +270,27 @@ namespace SqlServerStandIn
             return new List<string>();
         }
 
-        private void Execute(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)
+        private void Execute(List<SqlToken> statement, Dictionary<string, object> vars, TokenWriter output, byte done)
         {
-            s = s.Select(t => t.Kind == TokenKind.SystemVariable && t.Text.Equals("@@TRANCOUNT", StringComparison.OrdinalIgnoreCase)
+            statement = statement.Select(t => t.Kind == TokenKind.SystemVariable && t.Text.Equals("@@TRANCOUNT", StringComparison.OrdinalIgnoreCase)
                 ? new SqlToken(TokenKind.Number, _tranCount.ToString()) : t).ToList();
-            var first = s[0];
+            var first = statement[0];
             if (first.Is("SET"))
             {
-                if (s.Count > 2 && s[1].Kind == TokenKind.Variable && s[2].IsSymbol("="))
+                if (statement.Count > 2 && statement[1].Kind == TokenKind.Variable && statement[2].IsSymbol("="))
                 {
-                    if (!vars.ContainsKey(s[1].Text)) throw new SqlServerError(137, "Must declare the scalar variable \"" + s[1].Text + "\".");
-                    vars[s[1].Text] = Evaluate(s.GetRange(3, s.Count - 3), vars);
+                    if (!vars.ContainsKey(statement[1].Text)) throw new SqlServerError(137, "Must declare the scalar variable \"" + statement[1].Text + "\".");
+                    vars[statement[1].Text] = Evaluate(statement.GetRange(3, statement.Count - 3), vars);
                 }
-                else if (s.Count > 2 && s[1].Is("NOCOUNT")) _noCount = s[2].Is("ON");
-                else if (s.Count > 2 && s[1].Is("NO_BROWSETABLE")) _browse = s[2].Is("ON");
-                else if (s.Count > 2 && s[1].Is("FMTONLY")) _formatOnly = s[2].Is("ON");
-                else if (s.Count > 2 && s[1].Is("DATEFORMAT")) _dayFirst = s[2].Text.StartsWith("d", StringComparison.OrdinalIgnoreCase);
+                else if (statement.Count > 2 && statement[1].Is("NOCOUNT")) _noCount = statement[2].Is("ON");
+                else if (statement.Count > 2 && statement[1].Is("NO_BROWSETABLE")) _browse = statement[2].Is("ON");
+                else if (statement.Count > 2 && statement[1].Is("FMTONLY")) _formatOnly = statement[2].Is("ON");
+                else if (statement.Count > 2 && statement[1].Is("DATEFORMAT")) _dayFirst = statement[2].Text.StartsWith("d", StringComparison.OrdinalIgnoreCase);
                 return; // SET DATEFORMAT, ANSI_*, LANGUAGE, TRANSACTION ISOLATION LEVEL, XACT_ABORT, ...: nothing to do here.
             }
             if (first.Is("DECLARE"))
             {
-                foreach (var item in SqlRewriter.Arguments(s, 1, s.Count))
+                foreach (var item in SqlRewriter.Arguments(statement, 1, statement.Count))
                 {
                     if (item.Count == 0 || item[0].Kind != TokenKind.Variable) continue;
                     int eq = item.FindIndex(t => t.IsSymbol("="));
@@ -298,49 +298,49 @@ namespace SqlServerStandIn
                 }
                 return;
             }
-            if (first.Is("BEGIN") && s.Count > 1 && (s[1].Is("TRAN") || s[1].Is("TRANSACTION"))) { Begin(output); return; }
+            if (first.Is("BEGIN") && statement.Count > 1 && (statement[1].Is("TRAN") || statement[1].Is("TRANSACTION"))) { Begin(output); return; }
             if (first.Is("COMMIT")) { Commit(output); return; }
             if (first.Is("ROLLBACK")) { Rollback(output); return; }
             if (first.Is("BEGIN") || first.Is("END") || first.Is("PRINT") || first.Is("USE") || first.Is("SAVE")) return;
-            if (first.Is("CREATE") && TableFunctions.Define(s)) return;
+            if (first.Is("CREATE") && TableFunctions.Define(statement)) return;
             if (first.Is("EXEC") || first.Is("EXECUTE"))
             {
-                int at = s.Count > 3 && s[1].Kind == TokenKind.Variable && s[2].IsSymbol("=") ? 3 : 1;
-                string name = string.Join("", s.Skip(at).TakeWhile(t => t.Kind == TokenKind.Word || t.Kind == TokenKind.Name || t.IsSymbol(".")).Select(t => t.Text));
+                int at = statement.Count > 3 && statement[1].Kind == TokenKind.Variable && statement[2].IsSymbol("=") ? 3 : 1;
+                string name = string.Join("", statement.Skip(at).TakeWhile(t => t.Kind == TokenKind.Word || t.Kind == TokenKind.Name || t.IsSymbol(".")).Select(t => t.Text));
                 string proc = name.Substring(name.LastIndexOf('.') + 1);
                 if (proc.Equals("sp_setapprole", StringComparison.OrdinalIgnoreCase) || proc.Equals("sp_unsetapprole", StringComparison.OrdinalIgnoreCase)) return;
-                if (proc.Equals("sp_tablecollations_100", StringComparison.OrdinalIgnoreCase) && s.Count > at + 1) { TableCollations(s.Last().Text, output, done); return; }
+                if (proc.Equals("sp_tablecollations_100", StringComparison.OrdinalIgnoreCase) && statement.Count > at + 1) { TableCollations(statement.Last().Text, output, done); return; }
                 throw new SqlServerError(2812, "Could not find stored procedure '" + name + "'.");
             }
             // SQL Server's BEGIN TRAN takes no lock: SQLite's one write lock is taken at the transaction's first write, so
             // another connection may write before it (a number handed out on a connection of its own).
             if (_tranCount > 0 && !_writing && !first.Is("SELECT")) { Run("BEGIN IMMEDIATE"); _writing = true; }
-            if (first.Is("SELECT") && SelectInto(s, vars, output, done)) return;
-            if (first.Is("INSERT") && s.Count > 2 && s[1].Is("BULK"))
+            if (first.Is("SELECT") && SelectInto(statement, vars, output, done)) return;
+            if (first.Is("INSERT") && statement.Count > 2 && statement[1].Is("BULK"))
             {
                 // INSERT BULK table (columns) [WITH (...)]: the rows come in the bulk load message that follows.
-                string table = string.Join("", s.Skip(2).TakeWhile(t => !t.IsSymbol("(")).Select(t => t.Text));
+                string table = string.Join("", statement.Skip(2).TakeWhile(t => !t.IsSymbol("(")).Select(t => t.Text));
                 _bulkTable = table.Substring(table.LastIndexOf('.') + 1).Trim('[', ']');
                 return;
             }
-            if (first.Is("INSERT")) s = InsertColumns(s);
+            if (first.Is("INSERT")) statement = InsertColumns(statement);
 
             // SELECT @a = x, @b = y FROM ...: the last row's values go to the variables.
             var assigned = new List<string>();
             if (first.Is("SELECT"))
             {
-                s = new List<SqlToken>(s);
+                statement = new List<SqlToken>(statement);
                 int depth = 0;
-                for (int i = 1; i + 1 < s.Count; i++)
+                for (int i = 1; i + 1 < statement.Count; i++)
                 {
-                    if (s[i].IsSymbol("(")) depth++;
-                    else if (s[i].IsSymbol(")")) depth--;
-                    else if (depth == 0 && s[i].Is("FROM")) break;
-                    else if (depth == 0 && s[i].Kind == TokenKind.Variable && s[i + 1].IsSymbol("=")
-                             && (s[i - 1].Is("SELECT") || s[i - 1].IsSymbol(",") || s[i - 1].Is("DISTINCT") || (i > 2 && s[i - 2].Is("TOP"))))
+                    if (statement[i].IsSymbol("(")) depth++;
+                    else if (statement[i].IsSymbol(")")) depth--;
+                    else if (depth == 0 && statement[i].Is("FROM")) break;
+                    else if (depth == 0 && statement[i].Kind == TokenKind.Variable && statement[i + 1].IsSymbol("=")
+                             && (statement[i - 1].Is("SELECT") || statement[i - 1].IsSymbol(",") || statement[i - 1].Is("DISTINCT") || (i > 2 && statement[i - 2].Is("TOP"))))
                     {
-                        assigned.Add(s[i].Text);
-                        s.RemoveRange(i, 2);
+                        assigned.Add(statement[i].Text);
+                        statement.RemoveRange(i, 2);
                         i--;
                     }
                 }
@@ -351,18 +351,18 @@ namespace SqlServerStandIn
             if (first.Is("SELECT"))
             {
                 int depth = 0, item = 0;
-                for (int i = 1; i < s.Count; i++)
+                for (int i = 1; i < statement.Count; i++)
                 {
-                    if (s[i].IsSymbol("(")) depth++;
-                    else if (s[i].IsSymbol(")")) depth--;
-                    else if (depth == 0 && s[i].Is("FROM")) break;
-                    else if (depth == 0 && s[i].IsSymbol(",")) item++;
-                    else if (depth == 0 && (s[i - 1].Is("SELECT") || s[i - 1].IsSymbol(","))
-                             && (s[i].Is("SCOPE_IDENTITY") || s[i].Text.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase))) identityColumns.Add(item);
+                    if (statement[i].IsSymbol("(")) depth++;
+                    else if (statement[i].IsSymbol(")")) depth--;
+                    else if (depth == 0 && statement[i].Is("FROM")) break;
+                    else if (depth == 0 && statement[i].IsSymbol(",")) item++;
+                    else if (depth == 0 && (statement[i - 1].Is("SELECT") || statement[i - 1].IsSymbol(","))
+                             && (statement[i].Is("SCOPE_IDENTITY") || statement[i].Text.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase))) identityColumns.Add(item);
                 }
             }
 
-            using (var cmd = Command(s, vars))
+            using (var cmd = Command(statement, vars))
             using (var reader = cmd.ExecuteReader())
             {
                 if (reader.FieldCount > 0)
@@ -401,7 +401,7 @@ namespace SqlServerStandIn
                         if ((decl == null || decl == "BLOB") && (first.Is("SELECT") || first.Is("WITH")) && rows.All(r => r[index] is DBNull))
                         {
                             if (types == null) types = Types(vars);
-                            try { decl = types.Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
+                            try { decl = types.Column(statement, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
                         }
                         if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
                         else if (decl == "DECIMAL" || decl == "NUMERIC" || decl == "DECIMAL_REAL" || decl == "NUMERIC_REAL") decl = FullDeclared(reader, i) ?? decl;
@@ -410,7 +410,7 @@ namespace SqlServerStandIn
                         // column (SQLite names its values' type; ISNULL of two tinyint columns is a tinyint): typed as SQL Server types it.
                         else if ((decl == "INTEGER" || decl == "TEXT" && rows.All(r => r[index] is DBNull || SqlValues.ParseDate(r[index]) != null))
                                  && (first.Is("SELECT") || first.Is("WITH")) && FullDeclared(reader, i) == null)
-                            try { decl = (types ?? (types = Types(vars))).Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
+                            try { decl = (types ?? (types = Types(vars))).Column(statement, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
                         columns.Add(SqlValues.ColumnFor(reader.GetName(i), decl, rows.Select(r => r[index])));
                     }
                     if (_browse || _formatOnly) AddBrowseInfo(reader, columns);
@@ -494,8 +494,8 @@ namespace SqlServerStandIn
             }
             catch (Exception ex)
             {
-                var e = Map(ex);
-                output.Error(e.Number, e.Message, 16);
+                var error = Map(ex);
+                output.Error(error.Number, error.Message, 16);
                 output.Done(0x02, 0, 0);
             }
         }
@@ -503,14 +503,14 @@ namespace SqlServerStandIn
         /// <summary>SELECT ... INTO table FROM ...: the table is made with the query's columns, each of the type its source
         /// column is declared with (an expression's: the type SQL Server gives it), and the query's rows go into it. False when
         /// the statement has no INTO.</summary>
-        private bool SelectInto(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)
+        private bool SelectInto(List<SqlToken> statement, Dictionary<string, object> vars, TokenWriter output, byte done)
         {
-            int into = ExpressionTypes.TopLevel(s, 1, "INTO", "FROM");
-            if (into == s.Count || !s[into].Is("INTO")) return false;
+            int into = ExpressionTypes.TopLevel(statement, 1, "INTO", "FROM");
+            if (into == statement.Count || !statement[into].Is("INTO")) return false;
             int after = into + 2;
-            while (after + 1 < s.Count && s[after].IsSymbol(".")) after += 2; // dbo.Table
-            var table = s.GetRange(into + 1, after - into - 1);
-            var query = s.Take(into).Concat(s.Skip(after)).ToList();
+            while (after + 1 < statement.Count && statement[after].IsSymbol(".")) after += 2; // dbo.Table
+            var table = statement.GetRange(into + 1, after - into - 1);
+            var query = statement.Take(into).Concat(statement.Skip(after)).ToList();
             var columns = new List<string>();
             var types = Types(vars);
             using (var cmd = Command(query, vars))
@@ -528,21 +528,21 @@ namespace SqlServerStandIn
 
         /// <summary>INSERT [INTO] table VALUES/SELECT ... with no column list, into a table with an identity (an AUTOINCREMENT key):
         /// SQL Server leaves the identity out, so the other columns are named.</summary>
-        private List<SqlToken> InsertColumns(List<SqlToken> s)
+        private List<SqlToken> InsertColumns(List<SqlToken> statement)
         {
-            int at = s.Count > 1 && s[1].Is("INTO") ? 2 : 1;
-            if (at + 2 < s.Count && s[at + 1].IsSymbol(".")) at += 2; // dbo.Table
-            if (at + 1 >= s.Count || !(s[at + 1].Is("VALUES") || s[at + 1].Is("SELECT"))) return s;
+            int at = statement.Count > 1 && statement[1].Is("INTO") ? 2 : 1;
+            if (at + 2 < statement.Count && statement[at + 1].IsSymbol(".")) at += 2; // dbo.Table
+            if (at + 1 >= statement.Count || !(statement[at + 1].Is("VALUES") || statement[at + 1].Is("SELECT"))) return statement;
             using (var cmd = _db.CreateCommand())
             {
                 cmd.CommandText = "SELECT group_concat('[' || name || ']', ', ') FROM pragma_table_info(@t) WHERE NOT (pk = 1 AND type = 'INTEGER') AND EXISTS "
                     + "(SELECT 1 FROM sqlite_master WHERE name = @t COLLATE NOCASE AND sql LIKE '%AUTOINCREMENT%' UNION ALL SELECT 1 FROM temp.sqlite_master WHERE name = @t COLLATE NOCASE AND sql LIKE '%AUTOINCREMENT%')";
-                cmd.Parameters.AddWithValue("@t", s[at].Text);
+                cmd.Parameters.AddWithValue("@t", statement[at].Text);
                 var columns = cmd.ExecuteScalar() as string;
-                if (columns == null) return s;
-                var r = new List<SqlToken>(s);
-                r.InsertRange(at + 1, SqlRewriter.Tokenize("(" + columns + ")"));
-                return r;
+                if (columns == null) return statement;
+                var result = new List<SqlToken>(statement);
+                result.InsertRange(at + 1, SqlRewriter.Tokenize("(" + columns + ")"));
+                return result;
             }
         }
 
@@ -593,7 +593,7 @@ namespace SqlServerStandIn
 
         private ExpressionTypes Types(Dictionary<string, object> vars)
         {
-            return new ExpressionTypes(q => Probe(q, vars), name => { object v; return vars.TryGetValue(name, out v) ? v : null; }, ViewSql);
+            return new ExpressionTypes(q => Probe(q, vars), name => { object value; return vars.TryGetValue(name, out value) ? value : null; }, ViewSql);
         }
 
         /// <summary>The declared type of the first column of a query, run for no rows.</summary>

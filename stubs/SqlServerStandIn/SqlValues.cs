@@ -11,82 +11,82 @@ namespace SqlServerStandIn
 {
     internal static class SqlValues
     {
-        private static readonly CultureInfo Inv = CultureInfo.InvariantCulture;
+        private static readonly CultureInfo Invariant = CultureInfo.InvariantCulture;
 
-        public static string FormatDate(DateTime t) { return t.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv); }
+        public static string FormatDate(DateTime date) { return date.ToString("yyyy-MM-dd HH:mm:ss.fff", Invariant); }
 
-        public static DateTime? ParseDate(object v)
+        public static DateTime? ParseDate(object value)
         {
-            if (v == null || v is DBNull) return null;
-            if (v is DateTime) return (DateTime)v;
-            if (v is long || v is double) return null;
-            DateTime t;
-            string s = Convert.ToString(v, Inv).Trim();
+            if (value == null || value is DBNull) return null;
+            if (value is DateTime) return (DateTime)value;
+            if (value is long || value is double) return null;
+            DateTime parsed;
+            string text = Convert.ToString(value, Invariant).Trim();
             string[] formats = { "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss.FFFFFFF", "yyyyMMdd", "dd/MM/yyyy", "dd/MM/yyyy HH:mm:ss" };
-            if (DateTime.TryParseExact(s, formats, Inv, DateTimeStyles.None, out t)) return t;
+            if (DateTime.TryParseExact(text, formats, Invariant, DateTimeStyles.None, out parsed)) return parsed;
             return null;
         }
 
-        public static string ToText(object v)
+        public static string ToText(object value)
         {
-            if (v is double) return ((double)v).ToString("R", Inv);
-            if (v is byte[]) return BitConverter.ToString((byte[])v).Replace("-", "");
-            return Convert.ToString(v, Inv);
+            if (value is double) return ((double)value).ToString("R", Invariant);
+            if (value is byte[]) return BitConverter.ToString((byte[])value).Replace("-", "");
+            return Convert.ToString(value, Invariant);
         }
 
-        public static object ToSqlite(object v)
+        public static object ToSqlite(object value)
         {
-            if (v == null || v is DBNull) return DBNull.Value;
-            if (v is bool) return (bool)v ? 1L : 0L;
-            if (v is decimal) return (double)(decimal)v;
-            if (v is DateTime) return FormatDate((DateTime)v);
-            if (v is Guid) return v.ToString();
-            if (v is int || v is short || v is byte) return Convert.ToInt64(v);
-            return v;
+            if (value == null || value is DBNull) return DBNull.Value;
+            if (value is bool) return (bool)value ? 1L : 0L;
+            if (value is decimal) return (double)(decimal)value;
+            if (value is DateTime) return FormatDate((DateTime)value);
+            if (value is Guid) return value.ToString();
+            if (value is int || value is short || value is byte) return Convert.ToInt64(value);
+            return value;
         }
 
         /// <summary>The column type SQL Server would answer with, from the declared type SQLite reports and the values.</summary>
         public static Column ColumnFor(string name, string declared, IEnumerable<object> values)
         {
-            var c = new Column { Name = name };
-            string d = (declared ?? "").ToUpperInvariant();
+            var column = new Column { Name = name };
+            string type = (declared ?? "").ToUpperInvariant();
             var present = values.Where(x => x != null && !(x is DBNull)).ToList();
-            if (d.Contains("BIT")) c.Kind = ColumnKind.Bit;
-            else if (d.Contains("INT") && !d.Contains("POINT"))
+            if (type.Contains("BIT")) column.Kind = ColumnKind.Bit;
+            else if (type.Contains("INT") && !type.Contains("POINT"))
             {
-                c.Kind = ColumnKind.Int;
-                c.Length = d.Contains("BIGINT") ? 8 : d.Contains("SMALLINT") ? 2 : d.Contains("TINYINT") ? 1 : 4;
-                if (c.Length < 8 && present.Any(x => !(x is long) || (long)x > int.MaxValue || (long)x < int.MinValue)) c.Length = 8;
-                if (present.Any(x => !(x is long))) c.Kind = ColumnKind.NVarChar;
+                column.Kind = ColumnKind.Int;
+                column.Length = type.Contains("BIGINT") ? 8 : type.Contains("SMALLINT") ? 2 : type.Contains("TINYINT") ? 1 : 4;
+                if (column.Length < 8 && present.Any(x => !(x is long) || (long)x > int.MaxValue || (long)x < int.MinValue)) column.Length = 8;
+                if (present.Any(x => !(x is long))) column.Kind = ColumnKind.NVarChar;
             }
-            else if (d.Contains("DATE") || d.Contains("TIME"))
-                c.Kind = present.All(x => ParseDate(x) != null) ? ColumnKind.DateTime : ColumnKind.NVarChar;
-            else if (d.Contains("DEC") || d.Contains("NUMERIC") || d.Contains("MONEY"))
+            else if (type.Contains("DATE") || type.Contains("TIME"))
+                column.Kind = present.All(x => ParseDate(x) != null) ? ColumnKind.DateTime : ColumnKind.NVarChar;
+            else if (type.Contains("DEC") || type.Contains("NUMERIC") || type.Contains("MONEY"))
             {
-                c.Kind = ColumnKind.Decimal;
-                var m = Regex.Match(d, @"\(\s*\d+\s*,\s*(\d+)\s*\)");
-                c.Scale = m.Success ? int.Parse(m.Groups[1].Value) : d.Contains("MONEY") ? 4 : 0;
-                if (present.Any(x => !(x is long) && !(x is double))) c.Kind = ColumnKind.NVarChar;
+                column.Kind = ColumnKind.Decimal;
+                var match = Regex.Match(type, @"\(\s*\d+\s*,\s*(\d+)\s*\)");
+                column.Scale = match.Success ? int.Parse(match.Groups[1].Value) : type.Contains("MONEY") ? 4 : 0;
+                if (present.Any(x => !(x is long) && !(x is double))) column.Kind = ColumnKind.NVarChar;
             }
-            else if (d.Contains("FLOA") || d.Contains("REAL") || d.Contains("DOUB"))
-                c.Kind = present.All(x => x is long || x is double) ? ColumnKind.Float : ColumnKind.NVarChar;
-            else if (d.Contains("CHAR") || d.Contains("TEXT") || d.Contains("CLOB") || d.Contains("UNIQUEIDENTIFIER"))
-                c.Kind = ColumnKind.NVarChar;
-            else if (d.Contains("BLOB") || d.Contains("BINARY") || d.Contains("IMAGE"))
-                c.Kind = ColumnKind.VarBinary;
+            else if (type.Contains("FLOA") || type.Contains("REAL") || type.Contains("DOUB"))
+                column.Kind = present.All(x => x is long || x is double) ? ColumnKind.Float : ColumnKind.NVarChar;
+            else if (type.Contains("CHAR") || type.Contains("TEXT") || type.Contains("CLOB") || type.Contains("UNIQUEIDENTIFIER"))
+                column.Kind = ColumnKind.NVarChar;
+            else if (type.Contains("BLOB") || type.Contains("BINARY") || type.Contains("IMAGE"))
+                column.Kind = ColumnKind.VarBinary;
             else if (present.Count > 0 && present.All(x => x is long))
             {
-                c.Kind = ColumnKind.Int;
-                c.Length = present.Any(x => (long)x > int.MaxValue || (long)x < int.MinValue) ? 8 : 4;
+                column.Kind = ColumnKind.Int;
+                column.Length = present.Any(x => (long)x > int.MaxValue || (long)x < int.MinValue) ? 8 : 4;
             }
-            else if (present.Count > 0 && present.All(x => x is long || x is double)) c.Kind = ColumnKind.Float;
-            else if (present.Count > 0 && present.All(x => x is byte[])) c.Kind = ColumnKind.VarBinary;
-            else if (d.Length == 0 && LooksLikeDates(present))
-                c.Kind = ColumnKind.DateTime; // GETDATE() and other dates computed in the query
-            else c.Kind = ColumnKind.NVarChar;
-            if (c.Kind == ColumnKind.NVarChar) c.Max = present.Any(x => ToText(x).Length > 4000);
-            if (c.Kind == ColumnKind.VarBinary) c.Max = present.Any(x => !(x is byte[]) || ((byte[])x).Length > 8000);
-            return c;
+            else if (present.Count > 0 && present.All(x => x is long || x is double)) column.Kind = ColumnKind.Float;
+            else if (present.Count > 0 && present.All(x => x is byte[])) column.Kind = ColumnKind.VarBinary;
+            else if (type.Length == 0 && LooksLikeDates(present))
+                column.Kind = ColumnKind.DateTime; // GETDATE() and other dates computed in the query
+            else column.Kind = ColumnKind.NVarChar;
+            if (column.Kind == ColumnKind.NVarChar) column.Max = present.Any(x => ToText(x).Length > 4000);
+            if (column.Kind == ColumnKind.VarBinary) column.Max = present.Any(x => !(x is byte[]) || ((byte[])x).Length > 8000);
+            return column;
         }
 
         /// <summary>Text values that are all dates as this stand-in writes them (GETDATE(), DATEADD, date parameters).</summary>
@@ -111,68 +111,68 @@ namespace SqlServerStandIn
         }
 
         /// <summary>T-SQL's CHARINDEX: the 1-based position of find in s from start on, 0 when absent, NULL with a NULL argument.</summary>
-        private static long? CharIndex(object find, object s, long start)
+        private static long? CharIndex(object find, object value, long start)
         {
-            if (s == null || s is DBNull || find == null || find is DBNull) return null;
-            string text = ToText(s);
+            if (value == null || value is DBNull || find == null || find is DBNull) return null;
+            string text = ToText(value);
             return text.IndexOf(ToText(find), (int)Math.Min(Math.Max(start - 1, 0), text.Length), StringComparison.OrdinalIgnoreCase) + 1;
         }
 
-        public static void RegisterFunctions(SqliteConnection c)
+        public static void RegisterFunctions(SqliteConnection connection)
         {
-            c.CreateFunction("GETDATE", () => FormatDate(DateTime.Now));
-            c.CreateFunction("GETUTCDATE", () => FormatDate(DateTime.UtcNow));
-            c.CreateFunction("NEWID", () => Guid.NewGuid().ToString().ToUpperInvariant());
+            connection.CreateFunction("GETDATE", () => FormatDate(DateTime.Now));
+            connection.CreateFunction("GETUTCDATE", () => FormatDate(DateTime.UtcNow));
+            connection.CreateFunction("NEWID", () => Guid.NewGuid().ToString().ToUpperInvariant());
             // IDENT_CURRENT('T'): the last identity given in T, kept by SQLite for AUTOINCREMENT keys.
-            c.CreateFunction("IDENT_CURRENT", (string table) =>
+            connection.CreateFunction("IDENT_CURRENT", (string table) =>
             {
-                using (var cmd = c.CreateCommand())
+                using (var cmd = connection.CreateCommand())
                 {
                     cmd.CommandText = "SELECT seq FROM sqlite_sequence WHERE name = @t COLLATE NOCASE";
                     cmd.Parameters.AddWithValue("@t", table.Trim('[', ']'));
                     return cmd.ExecuteScalar();
                 }
             });
-            c.CreateFunction("TSQL_LEFT", (object s, long n) => s == null || s is DBNull ? null : Cut(ToText(s), 0, n));
-            c.CreateFunction("TSQL_RIGHT", (object s, long n) => s == null || s is DBNull ? null : Right(ToText(s), n));
-            c.CreateFunction("TSQL_LEN", (object s) => s == null || s is DBNull ? (long?)null : ToText(s).TrimEnd(' ').Length);
-            c.CreateFunction("CHARINDEX", (object find, object s) => CharIndex(find, s, 1));
-            c.CreateFunction("CHARINDEX", (object find, object s, long start) => CharIndex(find, s, start));
-            c.CreateFunction("YEAR", (object d) => Part(d, t => t.Year));
-            c.CreateFunction("MONTH", (object d) => Part(d, t => t.Month));
-            c.CreateFunction("DAY", (object d) => Part(d, t => t.Day));
-            c.CreateFunction("TSQL_DATEPART", (string part, object d) => Part(d, t => DatePart(part, t)));
-            c.CreateFunction("TSQL_DATEADD", (string part, long? n, object d) => n != null && ParseDate(d) is DateTime t ? FormatDate(DateAdd(part, n.Value, t)) : null);
-            c.CreateFunction("TSQL_DATEDIFF", (string part, object a, object b) => ParseDate(a) is DateTime x && ParseDate(b) is DateTime y ? DateDiff(part, x, y) : (long?)null);
-            c.CreateFunction("QUOTENAME", (object s) => s == null || s is DBNull ? null : "[" + ToText(s).Replace("]", "]]") + "]");
-            c.CreateFunction("OBJECT_ID", (object name) => ObjectId(c, name));
-            c.CreateFunction("OBJECT_ID", (object name, object type) => ObjectId(c, name));
-            c.CreateFunction("TSQL_CONVERT", (string type, object v, object style) => ConvertTo(type, v, style));
-            c.CreateFunction("STUFF", (object s, long start, long n, object with) => Stuff(s, start, n, with));
-            c.CreateFunction("TSQL_XMLTEXT", (object v) => v == null || v is DBNull ? null : ToText(v).Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("\r", "&#x0D;"));
-            c.CreateFunction("SPACE", (object n) => n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : new string(' ', (int)Math.Min(Convert.ToInt64(n), 8000)));
-            c.CreateFunction("REPLICATE", (object s, object n) => s == null || s is DBNull || n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : string.Concat(Enumerable.Repeat(ToText(s), (int)Math.Min(Convert.ToInt64(n), 8000))));
-            c.CreateFunction("TSQL_COLUMNTYPE", (string declared, string part) => ColumnType(declared, part));
-            c.CreateFunction("ISNUMERIC", (object v) => v is long || v is double || v is string && double.TryParse((string)v, NumberStyles.Any, Inv, out _) ? 1L : 0L);
+            connection.CreateFunction("TSQL_LEFT", (object s, long n) => s == null || s is DBNull ? null : Cut(ToText(s), 0, n));
+            connection.CreateFunction("TSQL_RIGHT", (object s, long n) => s == null || s is DBNull ? null : Right(ToText(s), n));
+            connection.CreateFunction("TSQL_LEN", (object s) => s == null || s is DBNull ? (long?)null : ToText(s).TrimEnd(' ').Length);
+            connection.CreateFunction("CHARINDEX", (object find, object s) => CharIndex(find, s, 1));
+            connection.CreateFunction("CHARINDEX", (object find, object s, long start) => CharIndex(find, s, start));
+            connection.CreateFunction("YEAR", (object d) => Part(d, t => t.Year));
+            connection.CreateFunction("MONTH", (object d) => Part(d, t => t.Month));
+            connection.CreateFunction("DAY", (object d) => Part(d, t => t.Day));
+            connection.CreateFunction("TSQL_DATEPART", (string part, object d) => Part(d, t => DatePart(part, t)));
+            connection.CreateFunction("TSQL_DATEADD", (string part, long? n, object d) => n != null && ParseDate(d) is DateTime t ? FormatDate(DateAdd(part, n.Value, t)) : null);
+            connection.CreateFunction("TSQL_DATEDIFF", (string part, object a, object b) => ParseDate(a) is DateTime x && ParseDate(b) is DateTime y ? DateDiff(part, x, y) : (long?)null);
+            connection.CreateFunction("QUOTENAME", (object s) => s == null || s is DBNull ? null : "[" + ToText(s).Replace("]", "]]") + "]");
+            connection.CreateFunction("OBJECT_ID", (object name) => ObjectId(connection, name));
+            connection.CreateFunction("OBJECT_ID", (object name, object type) => ObjectId(connection, name));
+            connection.CreateFunction("TSQL_CONVERT", (string type, object v, object style) => ConvertTo(type, v, style));
+            connection.CreateFunction("STUFF", (object s, long start, long n, object with) => Stuff(s, start, n, with));
+            connection.CreateFunction("TSQL_XMLTEXT", (object v) => v == null || v is DBNull ? null : ToText(v).Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("\r", "&#x0D;"));
+            connection.CreateFunction("SPACE", (object n) => n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : new string(' ', (int)Math.Min(Convert.ToInt64(n), 8000)));
+            connection.CreateFunction("REPLICATE", (object s, object n) => s == null || s is DBNull || n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : string.Concat(Enumerable.Repeat(ToText(s), (int)Math.Min(Convert.ToInt64(n), 8000))));
+            connection.CreateFunction("TSQL_COLUMNTYPE", (string declared, string part) => ColumnType(declared, part));
+            connection.CreateFunction("ISNUMERIC", (object v) => v is long || v is double || v is string && double.TryParse((string)v, NumberStyles.Any, Invariant, out _) ? 1L : 0L);
         }
 
         /// <summary>T-SQL's STUFF: s with n characters from start (1-based) replaced by with; NULL where start is outside s or n is negative.</summary>
-        private static string Stuff(object s, long start, long n, object with)
+        private static string Stuff(object value, long start, long length, object with)
         {
-            if (s == null || s is DBNull) return null;
-            string text = ToText(s);
-            if (start < 1 || start > text.Length || n < 0) return null;
-            return text.Substring(0, (int)start - 1) + (with == null || with is DBNull ? "" : ToText(with)) + text.Substring((int)Math.Min(text.Length, start - 1 + n));
+            if (value == null || value is DBNull) return null;
+            string text = ToText(value);
+            if (start < 1 || start > text.Length || length < 0) return null;
+            return text.Substring(0, (int)start - 1) + (with == null || with is DBNull ? "" : ToText(with)) + text.Substring((int)Math.Min(text.Length, start - 1 + length));
         }
 
         /// <summary>What INFORMATION_SCHEMA.COLUMNS tells of a column declared as declared (varchar(60), DECIMAL_REAL(18,2), int):
         /// its DATA_TYPE, CHARACTER_MAXIMUM_LENGTH, NUMERIC_PRECISION or NUMERIC_SCALE.</summary>
         private static object ColumnType(string declared, string part)
         {
-            var m = Regex.Match(declared ?? "", @"^\s*(\w+)\s*(?:\(\s*(\d+)\s*(?:,\s*(\d+)\s*)?\))?");
-            string type = m.Groups[1].Value.ToLowerInvariant().Replace("_real", "");
+            var match = Regex.Match(declared ?? "", @"^\s*(\w+)\s*(?:\(\s*(\d+)\s*(?:,\s*(\d+)\s*)?\))?");
+            string type = match.Groups[1].Value.ToLowerInvariant().Replace("_real", "");
             if (type == "integer") type = "int";
-            long? size = m.Groups[2].Success ? long.Parse(m.Groups[2].Value) : (long?)null, scale = m.Groups[3].Success ? long.Parse(m.Groups[3].Value) : (long?)null;
+            long? size = match.Groups[2].Success ? long.Parse(match.Groups[2].Value) : (long?)null, scale = match.Groups[3].Success ? long.Parse(match.Groups[3].Value) : (long?)null;
             var whole = new Dictionary<string, long> { { "bigint", 19 }, { "int", 10 }, { "smallint", 5 }, { "tinyint", 3 }, { "money", 19 }, { "smallmoney", 10 } };
             bool text = type.Contains("char") || type.Contains("binary");
             switch (part)
@@ -193,25 +193,25 @@ namespace SqlServerStandIn
 
         /// <summary>OBJECT_ID: the table's or view's rowid in sqlite_master (tempdb's: the session's temporary tables, and the global ##tables in
         /// the database), or NULL when there is none.</summary>
-        private static long? ObjectId(SqliteConnection c, object name)
+        private static long? ObjectId(SqliteConnection connection, object name)
         {
             if (name == null || name is DBNull) return null;
-            string n = ToText(name);
-            bool tempdb = n.StartsWith("tempdb.", StringComparison.OrdinalIgnoreCase);
-            n = n.Substring(n.LastIndexOf('.') + 1).Trim('[', ']', '"');
-            string schema = tempdb && !n.StartsWith("##") ? "temp" : "main";
-            using (var cmd = c.CreateCommand())
+            string table = ToText(name);
+            bool tempdb = table.StartsWith("tempdb.", StringComparison.OrdinalIgnoreCase);
+            table = table.Substring(table.LastIndexOf('.') + 1).Trim('[', ']', '"');
+            string schema = tempdb && !table.StartsWith("##") ? "temp" : "main";
+            using (var cmd = connection.CreateCommand())
             {
                 cmd.CommandText = "SELECT rowid FROM " + schema + ".sqlite_master WHERE type IN ('table', 'view') AND name = @n COLLATE NOCASE";
-                cmd.Parameters.AddWithValue("@n", n);
+                cmd.Parameters.AddWithValue("@n", table);
                 object id = cmd.ExecuteScalar();
                 return id == null ? (long?)null : Convert.ToInt64(id);
             }
         }
 
-        private static string Cut(string s, long from, long n) { return s.Substring((int)from, (int)Math.Max(0, Math.Min(n, s.Length - from))); }
-        private static string Right(string s, long n) { n = Math.Max(0, Math.Min(n, s.Length)); return s.Substring(s.Length - (int)n); }
-        private static long? Part(object d, Func<DateTime, long> f) { var t = ParseDate(d); return t == null ? (long?)null : f(t.Value); }
+        private static string Cut(string text, long from, long length) { return text.Substring((int)from, (int)Math.Max(0, Math.Min(length, text.Length - from))); }
+        private static string Right(string text, long length) { length = Math.Max(0, Math.Min(length, text.Length)); return text.Substring(text.Length - (int)length); }
+        private static long? Part(object value, Func<DateTime, long> select) { var date = ParseDate(value); return date == null ? (long?)null : select(date.Value); }
 
         private static string Unit(string part)
         {
@@ -230,119 +230,119 @@ namespace SqlServerStandIn
             }
         }
 
-        private static long DatePart(string part, DateTime t)
+        private static long DatePart(string part, DateTime date)
         {
             switch (Unit(part))
             {
-                case "Y": return t.Year;
-                case "M": return t.Month;
-                case "D": return part.ToUpperInvariant().StartsWith("D") && part.Length <= 3 && part.ToUpperInvariant() != "DY" ? t.Day : t.DayOfYear;
-                case "H": return t.Hour;
-                case "N": return t.Minute;
-                case "S": return t.Second;
-                case "W": return CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(t, CalendarWeekRule.FirstDay, DayOfWeek.Sunday);
-                case "DW": return (long)t.DayOfWeek + 1;
-                case "Q": return (t.Month + 2) / 3;
-                default: return t.Millisecond;
+                case "Y": return date.Year;
+                case "M": return date.Month;
+                case "D": return part.ToUpperInvariant().StartsWith("D") && part.Length <= 3 && part.ToUpperInvariant() != "DY" ? date.Day : date.DayOfYear;
+                case "H": return date.Hour;
+                case "N": return date.Minute;
+                case "S": return date.Second;
+                case "W": return CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(date, CalendarWeekRule.FirstDay, DayOfWeek.Sunday);
+                case "DW": return (long)date.DayOfWeek + 1;
+                case "Q": return (date.Month + 2) / 3;
+                default: return date.Millisecond;
             }
         }
 
-        private static DateTime DateAdd(string part, long n, DateTime t)
+        private static DateTime DateAdd(string part, long number, DateTime date)
         {
             switch (Unit(part))
             {
-                case "Y": return t.AddYears((int)n);
-                case "M": return t.AddMonths((int)n);
-                case "Q": return t.AddMonths((int)n * 3);
-                case "W": return t.AddDays(n * 7);
-                case "H": return t.AddHours(n);
-                case "N": return t.AddMinutes(n);
-                case "S": return t.AddSeconds(n);
-                case "MS": return t.AddMilliseconds(n);
-                default: return t.AddDays(n);
+                case "Y": return date.AddYears((int)number);
+                case "M": return date.AddMonths((int)number);
+                case "Q": return date.AddMonths((int)number * 3);
+                case "W": return date.AddDays(number * 7);
+                case "H": return date.AddHours(number);
+                case "N": return date.AddMinutes(number);
+                case "S": return date.AddSeconds(number);
+                case "MS": return date.AddMilliseconds(number);
+                default: return date.AddDays(number);
             }
         }
 
-        private static long DateDiff(string part, DateTime a, DateTime b)
+        private static long DateDiff(string part, DateTime start, DateTime end)
         {
             switch (Unit(part))
             {
-                case "Y": return b.Year - a.Year;
-                case "M": return (b.Year - a.Year) * 12 + b.Month - a.Month;
-                case "Q": return (b.Year - a.Year) * 4 + (b.Month - 1) / 3 - (a.Month - 1) / 3;
-                case "W": return (long)Math.Floor((b.Date.AddDays(-(int)b.DayOfWeek) - a.Date.AddDays(-(int)a.DayOfWeek)).TotalDays / 7);
-                case "H": return (long)Math.Floor((new DateTime(b.Year, b.Month, b.Day, b.Hour, 0, 0) - new DateTime(a.Year, a.Month, a.Day, a.Hour, 0, 0)).TotalHours);
-                case "N": return (long)Math.Floor((b - a).TotalMinutes);
-                case "S": return (long)Math.Floor((b - a).TotalSeconds);
-                case "MS": return (long)(b - a).TotalMilliseconds;
-                default: return (long)(b.Date - a.Date).TotalDays;
+                case "Y": return end.Year - start.Year;
+                case "M": return (end.Year - start.Year) * 12 + end.Month - start.Month;
+                case "Q": return (end.Year - start.Year) * 4 + (end.Month - 1) / 3 - (start.Month - 1) / 3;
+                case "W": return (long)Math.Floor((end.Date.AddDays(-(int)end.DayOfWeek) - start.Date.AddDays(-(int)start.DayOfWeek)).TotalDays / 7);
+                case "H": return (long)Math.Floor((new DateTime(end.Year, end.Month, end.Day, end.Hour, 0, 0) - new DateTime(start.Year, start.Month, start.Day, start.Hour, 0, 0)).TotalHours);
+                case "N": return (long)Math.Floor((end - start).TotalMinutes);
+                case "S": return (long)Math.Floor((end - start).TotalSeconds);
+                case "MS": return (long)(end - start).TotalMilliseconds;
+                default: return (long)(end.Date - start.Date).TotalDays;
             }
         }
 
-        private static object ConvertTo(string type, object v, object style)
+        private static object ConvertTo(string type, object value, object style)
         {
-            if (v == null || v is DBNull) return null;
-            string t = type.ToUpperInvariant();
+            if (value == null || value is DBNull) return null;
+            string target = type.ToUpperInvariant();
             int length = int.MaxValue;
-            var m = Regex.Match(t, @"\((\d+)");
-            if (m.Success) length = int.Parse(m.Groups[1].Value);
-            if (t.Contains("CHAR") || t.Contains("TEXT"))
+            var match = Regex.Match(target, @"\((\d+)");
+            if (match.Success) length = int.Parse(match.Groups[1].Value);
+            if (target.Contains("CHAR") || target.Contains("TEXT"))
             {
-                string s;
-                var date = v is string && style != null && !(style is DBNull) ? ParseDate(v) : null;
+                string text;
+                var date = value is string && style != null && !(style is DBNull) ? ParseDate(value) : null;
                 if (date != null)
                 {
                     switch (Convert.ToInt32(style))
                     {
-                        case 103: s = date.Value.ToString("dd/MM/yyyy", Inv); break;
-                        case 101: s = date.Value.ToString("MM/dd/yyyy", Inv); break;
-                        case 112: s = date.Value.ToString("yyyyMMdd", Inv); break;
-                        case 108: s = date.Value.ToString("HH:mm:ss", Inv); break;
-                        case 120: case 20: s = date.Value.ToString("yyyy-MM-dd HH:mm:ss", Inv); break;
-                        case 23: s = date.Value.ToString("yyyy-MM-dd", Inv); break;
-                        default: s = date.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv); break;
+                        case 103: text = date.Value.ToString("dd/MM/yyyy", Invariant); break;
+                        case 101: text = date.Value.ToString("MM/dd/yyyy", Invariant); break;
+                        case 112: text = date.Value.ToString("yyyyMMdd", Invariant); break;
+                        case 108: text = date.Value.ToString("HH:mm:ss", Invariant); break;
+                        case 120: case 20: text = date.Value.ToString("yyyy-MM-dd HH:mm:ss", Invariant); break;
+                        case 23: text = date.Value.ToString("yyyy-MM-dd", Invariant); break;
+                        default: text = date.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", Invariant); break;
                     }
                 }
-                else s = ToText(v);
-                if (!m.Success && !t.Contains("MAX") && !t.Contains("TEXT")) length = 30;
-                return s.Length > length ? s.Substring(0, length) : s;
+                else text = ToText(value);
+                if (!match.Success && !target.Contains("MAX") && !target.Contains("TEXT")) length = 30;
+                return text.Length > length ? text.Substring(0, length) : text;
             }
-            if (t.StartsWith("DATE") || t.Contains("DATETIME"))
+            if (target.StartsWith("DATE") || target.Contains("DATETIME"))
             {
                 // Text with '/' is read as its style says: 103 day first, 101 (and no style, as the us_english default) month first.
-                DateTime x;
+                DateTime exact;
                 bool dayFirst = style != null && !(style is DBNull) && Convert.ToInt32(style) == 103;
                 // A number is SQL Server's datetime as days since 1900-01-01 (CAST(FLOOR(CAST(d AS FLOAT)) AS DATETIME), d's day).
-                if (v is long || v is double) return FormatDate(new DateTime(1900, 1, 1).AddDays(Convert.ToDouble(v)));
-                DateTime? d = v is string && DateTime.TryParseExact(((string)v).Trim(), dayFirst ? new[] { "d/M/yyyy", "d/M/yyyy H:mm:ss" } : new[] { "M/d/yyyy", "M/d/yyyy H:mm:ss" }, Inv, DateTimeStyles.None, out x) ? x : ParseDate(v);
-                if (d == null) return v;
-                return t == "DATE" ? FormatDate(d.Value.Date) : FormatDate(d.Value);
+                if (value is long || value is double) return FormatDate(new DateTime(1900, 1, 1).AddDays(Convert.ToDouble(value)));
+                DateTime? parsed = value is string && DateTime.TryParseExact(((string)value).Trim(), dayFirst ? new[] { "d/M/yyyy", "d/M/yyyy H:mm:ss" } : new[] { "M/d/yyyy", "M/d/yyyy H:mm:ss" }, Invariant, DateTimeStyles.None, out exact) ? exact : ParseDate(value);
+                if (parsed == null) return value;
+                return target == "DATE" ? FormatDate(parsed.Value.Date) : FormatDate(parsed.Value);
             }
-            if (t.Contains("INT") || t == "BIT")
+            if (target.Contains("INT") || target == "BIT")
             {
-                if (v is long) return t == "BIT" ? ((long)v != 0 ? 1L : 0L) : v;
-                if (v is double) return (long)Math.Truncate((double)v);
-                long l; double dd;
-                if (long.TryParse(ToText(v).Trim(), NumberStyles.Integer, Inv, out l)) return l;
-                if (double.TryParse(ToText(v).Trim(), NumberStyles.Float, Inv, out dd)) return (long)Math.Truncate(dd);
-                return v;
+                if (value is long) return target == "BIT" ? ((long)value != 0 ? 1L : 0L) : value;
+                if (value is double) return (long)Math.Truncate((double)value);
+                long whole; double number;
+                if (long.TryParse(ToText(value).Trim(), NumberStyles.Integer, Invariant, out whole)) return whole;
+                if (double.TryParse(ToText(value).Trim(), NumberStyles.Float, Invariant, out number)) return (long)Math.Truncate(number);
+                return value;
             }
-            if (t.Contains("DEC") || t.Contains("NUMERIC") || t.Contains("MONEY") || t.Contains("FLOAT") || t.Contains("REAL"))
+            if (target.Contains("DEC") || target.Contains("NUMERIC") || target.Contains("MONEY") || target.Contains("FLOAT") || target.Contains("REAL"))
             {
-                double dd;
-                if (v is long || v is double) dd = Convert.ToDouble(v);
-                else if (!double.TryParse(ToText(v).Trim(), NumberStyles.Float, Inv, out dd))
+                double number;
+                if (value is long || value is double) number = Convert.ToDouble(value);
+                else if (!double.TryParse(ToText(value).Trim(), NumberStyles.Float, Invariant, out number))
                 {
-                    DateTime? date = ParseDate(v);
-                    if (date == null) return v;
-                    dd = (date.Value - new DateTime(1900, 1, 1)).TotalDays;
+                    DateTime? date = ParseDate(value);
+                    if (date == null) return value;
+                    number = (date.Value - new DateTime(1900, 1, 1)).TotalDays;
                 }
-                var sm = Regex.Match(t, @",\s*(\d+)");
-                if (sm.Success) dd = Math.Round(dd, int.Parse(sm.Groups[1].Value));
-                else if (t.Contains("DEC") || t.Contains("NUMERIC")) dd = Math.Round(dd);
-                return dd;
+                var scaleMatch = Regex.Match(target, @",\s*(\d+)");
+                if (scaleMatch.Success) number = Math.Round(number, int.Parse(scaleMatch.Groups[1].Value));
+                else if (target.Contains("DEC") || target.Contains("NUMERIC")) number = Math.Round(number);
+                return number;
             }
-            return v;
+            return value;
         }
     }
 }
