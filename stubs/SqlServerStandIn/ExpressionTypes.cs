@@ -50,74 +50,74 @@ namespace SqlServerStandIn
             finally { _depth--; _with = with; }
         }
 
-        internal static int SelectList(List<SqlToken> q, out int end)
+        internal static int SelectList(List<SqlToken> query, out int end)
         {
             int start = 1;
-            if (start < q.Count && (q[start].Is("DISTINCT") || q[start].Is("ALL"))) start++;
-            if (start < q.Count && q[start].Is("TOP")) start = start + 1 < q.Count && q[start + 1].IsSymbol("(") ? SqlRewriter.Close(q, start + 1) + 1 : start + 2;
-            if (start < q.Count && q[start].Is("PERCENT")) start++;
-            end = TopLevel(q, start, "FROM", "INTO", "WHERE", "GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "OPTION");
+            if (start < query.Count && (query[start].Is("DISTINCT") || query[start].Is("ALL"))) start++;
+            if (start < query.Count && query[start].Is("TOP")) start = start + 1 < query.Count && query[start + 1].IsSymbol("(") ? SqlRewriter.Close(query, start + 1) + 1 : start + 2;
+            if (start < query.Count && query[start].Is("PERCENT")) start++;
+            end = TopLevel(query, start, "FROM", "INTO", "WHERE", "GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "OPTION");
             return start;
         }
 
         /// <summary>The first of the words at the top level of t from start on, or t.Count.</summary>
-        internal static int TopLevel(List<SqlToken> t, int start, params string[] words)
+        internal static int TopLevel(List<SqlToken> tokens, int start, params string[] words)
         {
-            for (int i = start, depth = 0; i < t.Count; i++)
+            for (int i = start, depth = 0; i < tokens.Count; i++)
             {
-                if (t[i].IsSymbol("(")) depth++;
-                else if (t[i].IsSymbol(")")) depth--;
-                else if (depth == 0 && words.Any(w => t[i].Is(w))) return i;
+                if (tokens[i].IsSymbol("(")) depth++;
+                else if (tokens[i].IsSymbol(")")) depth--;
+                else if (depth == 0 && words.Any(w => tokens[i].Is(w))) return i;
             }
-            return t.Count;
+            return tokens.Count;
         }
 
         /// <summary>The name a select item comes back under: its alias (name = x, x AS name, x name) or the column it is.</summary>
         internal static string Named(List<SqlToken> item, out string alias)
         {
             alias = null;
-            int n = item.Count;
-            if (n >= 3 && item[1].IsSymbol("=") && item[0].Kind != TokenKind.Variable) alias = item[0].Text;
-            else if (n >= 3 && item[n - 2].Is("AS")) alias = item[n - 1].Text;
-            else if (n >= 2 && (item[n - 1].Kind == TokenKind.Name || item[n - 1].Kind == TokenKind.String || (item[n - 1].Kind == TokenKind.Word && !item[n - 1].Is("END")))
-                     && !item[n - 2].IsSymbol(".") && (item[n - 2].Kind != TokenKind.Symbol || item[n - 2].IsSymbol(")"))
-                     && !(item[n - 2].Kind == TokenKind.Word && Regex.IsMatch(item[n - 2].Text, "^(ELSE|THEN|WHEN|AND|OR|NOT|IS|CASE|DISTINCT)$", RegexOptions.IgnoreCase)))
-                alias = item[n - 1].Text;
+            int count = item.Count;
+            if (count >= 3 && item[1].IsSymbol("=") && item[0].Kind != TokenKind.Variable) alias = item[0].Text;
+            else if (count >= 3 && item[count - 2].Is("AS")) alias = item[count - 1].Text;
+            else if (count >= 2 && (item[count - 1].Kind == TokenKind.Name || item[count - 1].Kind == TokenKind.String || (item[count - 1].Kind == TokenKind.Word && !item[count - 1].Is("END")))
+                     && !item[count - 2].IsSymbol(".") && (item[count - 2].Kind != TokenKind.Symbol || item[count - 2].IsSymbol(")"))
+                     && !(item[count - 2].Kind == TokenKind.Word && Regex.IsMatch(item[count - 2].Text, "^(ELSE|THEN|WHEN|AND|OR|NOT|IS|CASE|DISTINCT)$", RegexOptions.IgnoreCase)))
+                alias = item[count - 1].Text;
             if (alias != null) return alias;
-            return n > 0 && (item[n - 1].Kind == TokenKind.Word || item[n - 1].Kind == TokenKind.Name) ? item[n - 1].Text : null;
+            return count > 0 && (item[count - 1].Kind == TokenKind.Word || item[count - 1].Kind == TokenKind.Name) ? item[count - 1].Text : null;
         }
 
         /// <summary>The expression of a select item, without its alias.</summary>
         private static List<SqlToken> Expr(List<SqlToken> item)
         {
-            int n = item.Count;
-            if (n >= 3 && item[1].IsSymbol("=") && item[0].Kind != TokenKind.Variable) return item.GetRange(2, n - 2);
-            if (n >= 3 && item[n - 2].Is("AS")) return item.GetRange(0, n - 2);
+            int count = item.Count;
+            if (count >= 3 && item[1].IsSymbol("=") && item[0].Kind != TokenKind.Variable) return item.GetRange(2, count - 2);
+            if (count >= 3 && item[count - 2].Is("AS")) return item.GetRange(0, count - 2);
             string alias;
             Named(item, out alias);
-            return alias != null ? item.GetRange(0, n - 1) : item;
+            return alias != null ? item.GetRange(0, count - 1) : item;
         }
 
         private static int Rank(string type)
         {
-            string t = type.ToUpperInvariant();
-            if (t.Contains("DATE") || t.Contains("TIME")) return 90;
-            if (t.Contains("FLOAT") || t.Contains("DOUBLE")) return 80;
-            if (t.StartsWith("REAL")) return 70;
-            if (t.Contains("DEC") || t.Contains("NUMERIC")) return 60;
-            if (t.Contains("MONEY")) return 50;
-            if (t.Contains("BIGINT")) return 40;
-            if (t.Contains("TINYINT")) return 30;
-            if (t.Contains("SMALLINT")) return 31;
-            if (t.Contains("INT")) return 32;
-            if (t.Contains("BIT")) return 20;
+            string upper = type.ToUpperInvariant();
+            if (upper.Contains("DATE") || upper.Contains("TIME")) return 90;
+            if (upper.Contains("FLOAT") || upper.Contains("DOUBLE")) return 80;
+            if (upper.StartsWith("REAL")) return 70;
+            if (upper.Contains("DEC") || upper.Contains("NUMERIC")) return 60;
+            if (upper.Contains("MONEY")) return 50;
+            if (upper.Contains("BIGINT")) return 40;
+            if (upper.Contains("TINYINT")) return 30;
+            if (upper.Contains("SMALLINT")) return 31;
+            if (upper.Contains("INT")) return 32;
+            if (upper.Contains("BIT")) return 20;
             return 10;
         }
 
         private static int Scale(string type)
         {
-            var m = Regex.Match(type, @",\s*(\d+)");
-            return m.Success ? int.Parse(m.Groups[1].Value) : 0;
+            var match = Regex.Match(type, @",\s*(\d+)");
+            return match.Success ? int.Parse(match.Groups[1].Value) : 0;
         }
 
         /// <summary>The type of higher precedence; two decimals give a decimal of the larger scale.</summary>
@@ -128,97 +128,97 @@ namespace SqlServerStandIn
             return Rank(b) > Rank(a) ? b : a;
         }
 
-        private string Expression(List<SqlToken> e, List<SqlToken> scope)
+        private string Expression(List<SqlToken> expression, List<SqlToken> scope)
         {
-            int collate = e.FindIndex(x => x.Is("COLLATE"));
-            if (collate >= 0) e = e.GetRange(0, collate);
-            while (e.Count > 0 && (e[0].IsSymbol("-") || e[0].IsSymbol("+") || e[0].IsSymbol("~"))) e = e.GetRange(1, e.Count - 1);
-            if (e.Count == 0) return null;
+            int collate = expression.FindIndex(x => x.Is("COLLATE"));
+            if (collate >= 0) expression = expression.GetRange(0, collate);
+            while (expression.Count > 0 && (expression[0].IsSymbol("-") || expression[0].IsSymbol("+") || expression[0].IsSymbol("~"))) expression = expression.GetRange(1, expression.Count - 1);
+            if (expression.Count == 0) return null;
             // Operands of the binary operators at the top level (a CASE ... END is one operand).
             var operands = new List<List<SqlToken>> { new List<SqlToken>() };
             bool text = false;
-            for (int i = 0, depth = 0, cases = 0; i < e.Count; i++)
+            for (int i = 0, depth = 0, cases = 0; i < expression.Count; i++)
             {
-                var x = e[i];
-                if (x.IsSymbol("(")) depth++;
-                else if (x.IsSymbol(")")) depth--;
-                else if (depth == 0 && x.Is("CASE")) cases++;
-                else if (depth == 0 && x.Is("END")) cases--;
+                var token = expression[i];
+                if (token.IsSymbol("(")) depth++;
+                else if (token.IsSymbol(")")) depth--;
+                else if (depth == 0 && token.Is("CASE")) cases++;
+                else if (depth == 0 && token.Is("END")) cases--;
                 var current = operands[operands.Count - 1];
-                if (depth == 0 && cases == 0 && x.Kind == TokenKind.Symbol && "+ - * / % || & | ^".Split(' ').Contains(x.Text) && current.Count > 0)
+                if (depth == 0 && cases == 0 && token.Kind == TokenKind.Symbol && "+ - * / % || & | ^".Split(' ').Contains(token.Text) && current.Count > 0)
                 {
-                    if (x.Text == "||") text = true;
+                    if (token.Text == "||") text = true;
                     operands.Add(new List<SqlToken>());
                     continue;
                 }
-                current.Add(x);
+                current.Add(token);
             }
             if (text) return "VARCHAR";
             if (operands.Count > 1) return operands.Select(o => Expression(o, scope)).Aggregate((string)null, Combine);
-            var f = e[0];
-            if (f.IsSymbol("(") && SqlRewriter.Close(e, 0) == e.Count - 1)
+            var first = expression[0];
+            if (first.IsSymbol("(") && SqlRewriter.Close(expression, 0) == expression.Count - 1)
             {
-                var inner = e.GetRange(1, e.Count - 2);
+                var inner = expression.GetRange(1, expression.Count - 2);
                 if (inner.Count > 0 && inner[0].Is("SELECT"))
                     return inner.Any(x => x.Is("XML")) ? "NVARCHAR" : Column(inner, 0, null);
                 return Expression(inner, scope);
             }
-            if (f.Is("CASE"))
+            if (first.Is("CASE"))
             {
                 string type = null;
-                for (int i = 1, depth = 0, cases = 0; i < e.Count; i++)
+                for (int i = 1, depth = 0, cases = 0; i < expression.Count; i++)
                 {
-                    if (e[i].IsSymbol("(")) depth++;
-                    else if (e[i].IsSymbol(")")) depth--;
-                    else if (depth == 0 && e[i].Is("CASE")) cases++;
-                    else if (depth == 0 && e[i].Is("END")) cases--;
-                    else if (depth == 0 && cases == 0 && (e[i].Is("THEN") || e[i].Is("ELSE")))
+                    if (expression[i].IsSymbol("(")) depth++;
+                    else if (expression[i].IsSymbol(")")) depth--;
+                    else if (depth == 0 && expression[i].Is("CASE")) cases++;
+                    else if (depth == 0 && expression[i].Is("END")) cases--;
+                    else if (depth == 0 && cases == 0 && (expression[i].Is("THEN") || expression[i].Is("ELSE")))
                     {
                         int to = i + 1;
-                        for (int d = 0, c = 0; to < e.Count; to++)
+                        for (int innerDepth = 0, innerCases = 0; to < expression.Count; to++)
                         {
-                            if (e[to].IsSymbol("(")) d++;
-                            else if (e[to].IsSymbol(")")) d--;
-                            else if (d == 0 && e[to].Is("CASE")) c++;
-                            else if (d == 0 && e[to].Is("END") && c-- == 0) break;
-                            else if (d == 0 && c == 0 && (e[to].Is("WHEN") || e[to].Is("ELSE"))) break;
+                            if (expression[to].IsSymbol("(")) innerDepth++;
+                            else if (expression[to].IsSymbol(")")) innerDepth--;
+                            else if (innerDepth == 0 && expression[to].Is("CASE")) innerCases++;
+                            else if (innerDepth == 0 && expression[to].Is("END") && innerCases-- == 0) break;
+                            else if (innerDepth == 0 && innerCases == 0 && (expression[to].Is("WHEN") || expression[to].Is("ELSE"))) break;
                         }
-                        type = Combine(type, Expression(e.GetRange(i + 1, to - i - 1), scope));
+                        type = Combine(type, Expression(expression.GetRange(i + 1, to - i - 1), scope));
                     }
                 }
                 return type;
             }
-            if (e.Count == 1 && f.Kind == TokenKind.String) return "VARCHAR";
-            if (e.Count == 1 && f.Kind == TokenKind.Number)
+            if (expression.Count == 1 && first.Kind == TokenKind.String) return "VARCHAR";
+            if (expression.Count == 1 && first.Kind == TokenKind.Number)
             {
-                if (f.Text.IndexOf('E') >= 0 || f.Text.IndexOf('e') >= 0) return "FLOAT";
-                int dot = f.Text.IndexOf('.');
-                if (dot >= 0) return "DECIMAL(38," + (f.Text.Length - dot - 1) + ")";
-                long l;
-                return long.TryParse(f.Text, out l) && l <= int.MaxValue ? "INT" : "DECIMAL(38,0)";
+                if (first.Text.IndexOf('E') >= 0 || first.Text.IndexOf('e') >= 0) return "FLOAT";
+                int dot = first.Text.IndexOf('.');
+                if (dot >= 0) return "DECIMAL(38," + (first.Text.Length - dot - 1) + ")";
+                long number;
+                return long.TryParse(first.Text, out number) && number <= int.MaxValue ? "INT" : "DECIMAL(38,0)";
             }
-            if (e.Count == 1 && f.Kind == TokenKind.Variable)
+            if (expression.Count == 1 && first.Kind == TokenKind.Variable)
             {
-                object v = _variable(f.Text);
-                if (v is string) return "VARCHAR";
-                if (v is bool) return "BIT";
-                if (v is DateTime) return "DATETIME";
-                if (v is decimal) return "DECIMAL(38," + ((decimal.GetBits((decimal)v)[3] >> 16) & 0xFF) + ")";
-                if (v is double || v is float) return "FLOAT";
-                if (v is long) return (long)v > int.MaxValue || (long)v < int.MinValue ? "BIGINT" : "INT";
-                if (v is int || v is short || v is byte) return "INT";
+                object value = _variable(first.Text);
+                if (value is string) return "VARCHAR";
+                if (value is bool) return "BIT";
+                if (value is DateTime) return "DATETIME";
+                if (value is decimal) return "DECIMAL(38," + ((decimal.GetBits((decimal)value)[3] >> 16) & 0xFF) + ")";
+                if (value is double || value is float) return "FLOAT";
+                if (value is long) return (long)value > int.MaxValue || (long)value < int.MinValue ? "BIGINT" : "INT";
+                if (value is int || value is short || value is byte) return "INT";
                 return null;
             }
-            if (e.Count == 1 && (f.Is("NULL"))) return null;
-            if (e.Count == 1 && (f.Is("GETDATE") || f.Is("CURRENT_TIMESTAMP"))) return "DATETIME";
-            int open = e.FindIndex(x => x.IsSymbol("("));
-            if (open > 0 && e.Take(open).All(x => x.Kind == TokenKind.Word || x.Kind == TokenKind.Name || x.IsSymbol(".")))
+            if (expression.Count == 1 && (first.Is("NULL"))) return null;
+            if (expression.Count == 1 && (first.Is("GETDATE") || first.Is("CURRENT_TIMESTAMP"))) return "DATETIME";
+            int open = expression.FindIndex(x => x.IsSymbol("("));
+            if (open > 0 && expression.Take(open).All(x => x.Kind == TokenKind.Word || x.Kind == TokenKind.Name || x.IsSymbol(".")))
             {
-                int close = SqlRewriter.Close(e, open);
-                if (close + 1 < e.Count && !e[close + 1].Is("OVER")) return null;
-                return Function(e[open - 1].Text.ToUpperInvariant(), SqlRewriter.Arguments(e, open + 1, close), scope);
+                int close = SqlRewriter.Close(expression, open);
+                if (close + 1 < expression.Count && !expression[close + 1].Is("OVER")) return null;
+                return Function(expression[open - 1].Text.ToUpperInvariant(), SqlRewriter.Arguments(expression, open + 1, close), scope);
             }
-            if (e.All(x => x.Kind == TokenKind.Word || x.Kind == TokenKind.Name || x.IsSymbol("."))) return Reference(e, scope);
+            if (expression.All(x => x.Kind == TokenKind.Word || x.Kind == TokenKind.Name || x.IsSymbol("."))) return Reference(expression, scope);
             return null;
         }
 
@@ -227,9 +227,9 @@ namespace SqlServerStandIn
             Func<int, string> arg = n =>
             {
                 if (n >= args.Count) return null;
-                var a = args[n];
-                if (a.Count > 0 && (a[0].Is("DISTINCT") || a[0].Is("ALL"))) a = a.GetRange(1, a.Count - 1);
-                return Expression(a, scope);
+                var argument = args[n];
+                if (argument.Count > 0 && (argument[0].Is("DISTINCT") || argument[0].Is("ALL"))) argument = argument.GetRange(1, argument.Count - 1);
+                return Expression(argument, scope);
             };
             switch (name)
             {
@@ -247,18 +247,18 @@ namespace SqlServerStandIn
                 case "SCOPE_IDENTITY": case "IDENT_CURRENT": return "NUMERIC(38,0)";
                 case "CAST": case "TRY_CAST":
                 {
-                    var a = args[0];
-                    int at = a.FindLastIndex(x => x.Is("AS"));
-                    return at < 0 ? null : string.Join("", a.Skip(at + 1).Select(x => x.Text));
+                    var argument = args[0];
+                    int at = argument.FindLastIndex(x => x.Is("AS"));
+                    return at < 0 ? null : string.Join("", argument.Skip(at + 1).Select(x => x.Text));
                 }
                 case "CONVERT": case "TRY_CONVERT": return string.Join("", args[0].Select(x => x.Text));
                 case "SUM": case "AVG":
                 {
-                    string t = arg(0);
-                    if (t == null) return null;
-                    int rank = Rank(t);
-                    if (rank == 60) return "DECIMAL(38," + (name == "AVG" ? Math.Max(6, Scale(t)) : Scale(t)) + ")";
-                    return rank >= 20 && rank < 40 ? "INT" : t;
+                    string type = arg(0);
+                    if (type == null) return null;
+                    int rank = Rank(type);
+                    if (rank == 60) return "DECIMAL(38," + (name == "AVG" ? Math.Max(6, Scale(type)) : Scale(type)) + ")";
+                    return rank >= 20 && rank < 40 ? "INT" : type;
                 }
                 case "MIN": case "MAX": case "ABS": case "ROUND": case "FLOOR": case "CEILING": case "ISNULL": case "NULLIF":
                     return arg(0) ?? (name == "ISNULL" ? arg(1) : null);

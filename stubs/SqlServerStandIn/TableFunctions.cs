@@ -44,69 +44,69 @@ namespace SqlServerStandIn
         }
 
         /// <summary>CREATE [OR ALTER] FUNCTION name (...) RETURNS TABLE AS RETURN (query): keeps it and answers true.</summary>
-        public static bool Define(List<SqlToken> s)
+        public static bool Define(List<SqlToken> statement)
         {
             int i = 1;
-            if (i + 1 < s.Count && s[i].Is("OR") && s[i + 1].Is("ALTER")) i += 2;
-            if (i + 2 >= s.Count || !s[i].Is("FUNCTION")) return false;
+            if (i + 1 < statement.Count && statement[i].Is("OR") && statement[i + 1].Is("ALTER")) i += 2;
+            if (i + 2 >= statement.Count || !statement[i].Is("FUNCTION")) return false;
             i++;
-            if (i + 2 < s.Count && s[i + 1].IsSymbol(".")) i += 2; // dbo.name
-            string name = s[i++].Text;
+            if (i + 2 < statement.Count && statement[i + 1].IsSymbol(".")) i += 2; // dbo.name
+            string name = statement[i++].Text;
             var parameters = new List<string>();
-            if (i < s.Count && s[i].IsSymbol("("))
+            if (i < statement.Count && statement[i].IsSymbol("("))
             {
-                int close = SqlRewriter.Close(s, i);
+                int close = SqlRewriter.Close(statement, i);
                 for (int j = i + 1; j < close; j++)
-                    if (s[j].Kind == TokenKind.Variable && (s[j - 1].IsSymbol("(") || s[j - 1].IsSymbol(","))) parameters.Add(s[j].Text);
+                    if (statement[j].Kind == TokenKind.Variable && (statement[j - 1].IsSymbol("(") || statement[j - 1].IsSymbol(","))) parameters.Add(statement[j].Text);
                 i = close + 1;
             }
-            if (i + 3 >= s.Count || !s[i].Is("RETURNS") || !s[i + 1].Is("TABLE") || !s[i + 2].Is("AS") || !s[i + 3].Is("RETURN")) return false;
-            var body = s.GetRange(i + 4, s.Count - i - 4);
+            if (i + 3 >= statement.Count || !statement[i].Is("RETURNS") || !statement[i + 1].Is("TABLE") || !statement[i + 2].Is("AS") || !statement[i + 3].Is("RETURN")) return false;
+            var body = statement.GetRange(i + 4, statement.Count - i - 4);
             if (body.Count > 0 && body[0].IsSymbol("(") && SqlRewriter.Close(body, 0) == body.Count - 1) body = body.GetRange(1, body.Count - 2);
             Defined[name] = new Definition { Parameters = parameters, Body = body };
             return true;
         }
 
         /// <summary>Each call of a kept function, [dbo.]name(arguments) [AS alias], becomes (its query) alias.</summary>
-        public static List<SqlToken> Expand(List<SqlToken> t)
+        public static List<SqlToken> Expand(List<SqlToken> tokens)
         {
-            return Expand(t, 0);
+            return Expand(tokens, 0);
         }
 
-        private static List<SqlToken> Expand(List<SqlToken> t, int level)
+        private static List<SqlToken> Expand(List<SqlToken> tokens, int level)
         {
             Definition definition;
-            var r = new List<SqlToken>();
-            for (int i = 0; i < t.Count; i++)
+            var result = new List<SqlToken>();
+            for (int i = 0; i < tokens.Count; i++)
             {
-                if (level > 16 || (t[i].Kind != TokenKind.Word && t[i].Kind != TokenKind.Name) || i + 1 >= t.Count || !t[i + 1].IsSymbol("(")
-                    || !Defined.TryGetValue(t[i].Text, out definition))
+                if (level > 16 || (tokens[i].Kind != TokenKind.Word && tokens[i].Kind != TokenKind.Name) || i + 1 >= tokens.Count || !tokens[i + 1].IsSymbol("(")
+                    || !Defined.TryGetValue(tokens[i].Text, out definition))
                 {
-                    r.Add(t[i]);
+                    result.Add(tokens[i]);
                     continue;
                 }
-                if (r.Count > 1 && r[r.Count - 1].IsSymbol(".") && r[r.Count - 2].Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)) r.RemoveRange(r.Count - 2, 2);
-                int close = SqlRewriter.Close(t, i + 1);
-                var arguments = SqlRewriter.Arguments(t, i + 2, close);
+                if (result.Count > 1 && result[result.Count - 1].IsSymbol(".") && result[result.Count - 2].Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)) result.RemoveRange(result.Count - 2, 2);
+                int close = SqlRewriter.Close(tokens, i + 1);
+                var arguments = SqlRewriter.Arguments(tokens, i + 2, close);
                 var body = new List<SqlToken>();
-                foreach (var x in definition.Body)
+                foreach (var token in definition.Body)
                 {
-                    int at = x.Kind == TokenKind.Variable ? definition.Parameters.FindIndex(p => p.Equals(x.Text, StringComparison.OrdinalIgnoreCase)) : -1;
-                    if (at < 0) { body.Add(x); continue; }
+                    int at = token.Kind == TokenKind.Variable ? definition.Parameters.FindIndex(p => p.Equals(token.Text, StringComparison.OrdinalIgnoreCase)) : -1;
+                    if (at < 0) { body.Add(token); continue; }
                     body.Add(new SqlToken(TokenKind.Symbol, "("));
                     if (at < arguments.Count && arguments[at].Count > 0) body.AddRange(arguments[at]);
                     else body.Add(new SqlToken(TokenKind.Word, "NULL"));
                     body.Add(new SqlToken(TokenKind.Symbol, ")"));
                 }
-                r.Add(new SqlToken(TokenKind.Symbol, "("));
-                r.AddRange(Expand(body, level + 1));
-                r.Add(new SqlToken(TokenKind.Symbol, ")"));
-                var next = close + 1 < t.Count ? t[close + 1] : null;
+                result.Add(new SqlToken(TokenKind.Symbol, "("));
+                result.AddRange(Expand(body, level + 1));
+                result.Add(new SqlToken(TokenKind.Symbol, ")"));
+                var next = close + 1 < tokens.Count ? tokens[close + 1] : null;
                 bool aliased = next != null && (next.Is("AS") || next.Kind == TokenKind.Name || (next.Kind == TokenKind.Word && !NoAlias.Contains(next.Text)));
-                if (!aliased) r.Add(new SqlToken(TokenKind.Word, t[i].Text));
+                if (!aliased) result.Add(new SqlToken(TokenKind.Word, tokens[i].Text));
                 i = close;
             }
-            return r;
+            return result;
         }
     }
 }
