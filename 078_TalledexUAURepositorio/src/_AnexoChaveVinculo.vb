@@ -181,10 +181,10 @@ Public MustInherit Class _AnexoChaveVinculo
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukAnexoChaveVinculo As AnexoChaveVinculoColumnNames = Nothing
+    Private _columnNamesCOM As AnexoChaveVinculoColumnNames = Nothing
     Public Function ColumnNamesCOM() As AnexoChaveVinculoColumnNames
-        If mukAnexoChaveVinculo Is Nothing Then mukAnexoChaveVinculo = New AnexoChaveVinculoColumnNames
-        Return mukAnexoChaveVinculo
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New AnexoChaveVinculoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Constante_acv As String

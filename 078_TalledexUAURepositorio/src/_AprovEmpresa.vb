@@ -257,10 +257,10 @@ Partial Public MustInherit Class _AprovEmpresa
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukAprovEmpresa As AprovEmpresaColumnNames = Nothing
+    Private _columnNamesCOM As AprovEmpresaColumnNames = Nothing
     Public Function ColumnNamesCOM() As AprovEmpresaColumnNames
-        If mukAprovEmpresa Is Nothing Then mukAprovEmpresa = New AprovEmpresaColumnNames
-        Return mukAprovEmpresa
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New AprovEmpresaColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Empresa_ApEmp As Short

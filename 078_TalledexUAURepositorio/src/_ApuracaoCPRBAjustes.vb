@@ -180,10 +180,10 @@ Public MustInherit Class _ApuracaoCPRBAjustes
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukApuracaoCPRBAjustes As ApuracaoCPRBAjustesColumnNames = Nothing
+    Private _columnNamesCOM As ApuracaoCPRBAjustesColumnNames = Nothing
     Public Function ColumnNamesCOM() As ApuracaoCPRBAjustesColumnNames
-        If mukApuracaoCPRBAjustes Is Nothing Then mukApuracaoCPRBAjustes = New ApuracaoCPRBAjustesColumnNames
-        Return mukApuracaoCPRBAjustes
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ApuracaoCPRBAjustesColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_ApCprbA As Integer

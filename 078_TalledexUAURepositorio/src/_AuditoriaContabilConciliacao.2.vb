@@ -314,10 +314,10 @@ Public MustInherit Class _AuditoriaContabilConciliacao
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukAuditoriaContabilConciliacao As AuditoriaContabilConciliacaoColumnNames = Nothing
+    Private _columnNamesCOM As AuditoriaContabilConciliacaoColumnNames = Nothing
     Public Function ColumnNamesCOM() As AuditoriaContabilConciliacaoColumnNames
-        If mukAuditoriaContabilConciliacao Is Nothing Then mukAuditoriaContabilConciliacao = New AuditoriaContabilConciliacaoColumnNames
-        Return mukAuditoriaContabilConciliacao
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New AuditoriaContabilConciliacaoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_accl As Long

@@ -353,10 +353,10 @@ Public MustInherit Class _CadastroEmpreendimentoHist
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukCadastroEmpreendimentoHist As CadastroEmpreendimentoHistColumnNames = Nothing
+    Private _columnNamesCOM As CadastroEmpreendimentoHistColumnNames = Nothing
     Public Function ColumnNamesCOM() As CadastroEmpreendimentoHistColumnNames
-        If mukCadastroEmpreendimentoHist Is Nothing Then mukCadastroEmpreendimentoHist = New CadastroEmpreendimentoHistColumnNames
-        Return mukCadastroEmpreendimentoHist
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New CadastroEmpreendimentoHistColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Emp_EmpreeHist As Short

@@ -258,10 +258,10 @@ Public MustInherit Class _ComissaoDistribuicao
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukComissaoDistribuicao As ComissaoDistribuicaoColumnNames = Nothing
+    Private _columnNamesCOM As ComissaoDistribuicaoColumnNames = Nothing
     Public Function ColumnNamesCOM() As ComissaoDistribuicaoColumnNames
-        If mukComissaoDistribuicao Is Nothing Then mukComissaoDistribuicao = New ComissaoDistribuicaoColumnNames
-        Return mukComissaoDistribuicao
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ComissaoDistribuicaoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property CodHrq_cob As Integer

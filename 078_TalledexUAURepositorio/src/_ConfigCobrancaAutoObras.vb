@@ -163,10 +163,10 @@ Public MustInherit Class _ConfigCobrancaAutoObras
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukConfigCobrancaAutoObras As ConfigCobrancaAutoObrasColumnNames = Nothing
+    Private _columnNamesCOM As ConfigCobrancaAutoObrasColumnNames = Nothing
     Public Function ColumnNamesCOM() As ConfigCobrancaAutoObrasColumnNames
-        If mukConfigCobrancaAutoObras Is Nothing Then mukConfigCobrancaAutoObras = New ConfigCobrancaAutoObrasColumnNames
-        Return mukConfigCobrancaAutoObras
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ConfigCobrancaAutoObrasColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property NumCca_ccao As Integer

@@ -389,10 +389,10 @@ Public MustInherit Class _DicobWeb
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukDicobWeb As DicobWebColumnNames = Nothing
+    Private _columnNamesCOM As DicobWebColumnNames = Nothing
     Public Function ColumnNamesCOM() As DicobWebColumnNames
-        If mukDicobWeb Is Nothing Then mukDicobWeb = New DicobWebColumnNames
-        Return mukDicobWeb
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New DicobWebColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_dcw As Integer

@@ -163,10 +163,10 @@ Public MustInherit Class _FecharEmpRhFolhaObra
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukFecharEmpRhFolhaObra As FecharEmpRhFolhaObraColumnNames = Nothing
+    Private _columnNamesCOM As FecharEmpRhFolhaObraColumnNames = Nothing
     Public Function ColumnNamesCOM() As FecharEmpRhFolhaObraColumnNames
-        If mukFecharEmpRhFolhaObra Is Nothing Then mukFecharEmpRhFolhaObra = New FecharEmpRhFolhaObraColumnNames
-        Return mukFecharEmpRhFolhaObra
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New FecharEmpRhFolhaObraColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Empresa_FechObraRh As Short

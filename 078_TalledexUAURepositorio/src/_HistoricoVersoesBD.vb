@@ -281,10 +281,10 @@ Public MustInherit Class _HistoricoVersoesBD
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukHistoricoVersoesBD As HistoricoVersoesBDColumnNames = Nothing
+    Private _columnNamesCOM As HistoricoVersoesBDColumnNames = Nothing
     Public Function ColumnNamesCOM() As HistoricoVersoesBDColumnNames
-        If mukHistoricoVersoesBD Is Nothing Then mukHistoricoVersoesBD = New HistoricoVersoesBDColumnNames
-        Return mukHistoricoVersoesBD
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New HistoricoVersoesBDColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_hvbd As Integer

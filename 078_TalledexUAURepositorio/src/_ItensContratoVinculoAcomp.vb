@@ -183,10 +183,10 @@ Public MustInherit Class _ItensContratoVinculoAcomp
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukItensContratoVinculoAcomp As ItensContratoVinculoAcompColumnNames = Nothing
+    Private _columnNamesCOM As ItensContratoVinculoAcompColumnNames = Nothing
     Public Function ColumnNamesCOM() As ItensContratoVinculoAcompColumnNames
-        If mukItensContratoVinculoAcomp Is Nothing Then mukItensContratoVinculoAcomp = New ItensContratoVinculoAcompColumnNames
-        Return mukItensContratoVinculoAcomp
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ItensContratoVinculoAcompColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property NumIcv_icva As Integer

@@ -142,10 +142,10 @@ Public MustInherit Class _LotesProducao
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukLotesProducao As LotesProducaoColumnNames = Nothing
+    Private _columnNamesCOM As LotesProducaoColumnNames = Nothing
     Public Function ColumnNamesCOM() As LotesProducaoColumnNames
-        If mukLotesProducao Is Nothing Then mukLotesProducao = New LotesProducaoColumnNames
-        Return mukLotesProducao
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New LotesProducaoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_lotprod As Integer

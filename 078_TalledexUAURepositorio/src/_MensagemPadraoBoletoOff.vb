@@ -145,10 +145,10 @@ Public MustInherit Class _MensagemPadraoBoletoOff
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukMensagemPadraoBoletoOff As MensagemPadraoBoletoOffColumnNames = Nothing
+    Private _columnNamesCOM As MensagemPadraoBoletoOffColumnNames = Nothing
     Public Function ColumnNamesCOM() As MensagemPadraoBoletoOffColumnNames
-        If mukMensagemPadraoBoletoOff Is Nothing Then mukMensagemPadraoBoletoOff = New MensagemPadraoBoletoOffColumnNames
-        Return mukMensagemPadraoBoletoOff
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New MensagemPadraoBoletoOffColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property EmpresaMbl_mpbo As Short

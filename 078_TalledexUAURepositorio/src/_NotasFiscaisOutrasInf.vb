@@ -144,10 +144,10 @@ Public MustInherit Class _NotasFiscaisOutrasInf
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukNotasFiscaisOutrasInf As NotasFiscaisOutrasInfColumnNames = Nothing
+    Private _columnNamesCOM As NotasFiscaisOutrasInfColumnNames = Nothing
     Public Function ColumnNamesCOM() As NotasFiscaisOutrasInfColumnNames
-        If mukNotasFiscaisOutrasInf Is Nothing Then mukNotasFiscaisOutrasInf = New NotasFiscaisOutrasInfColumnNames
-        Return mukNotasFiscaisOutrasInf
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New NotasFiscaisOutrasInfColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Empresa_nfoi As Short

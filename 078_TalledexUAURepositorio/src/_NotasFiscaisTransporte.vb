@@ -295,10 +295,10 @@ Public MustInherit Class _NotasFiscaisTransporte
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukNotasFiscaisTransporte As NotasFiscaisTransporteColumnNames = Nothing
+    Private _columnNamesCOM As NotasFiscaisTransporteColumnNames = Nothing
     Public Function ColumnNamesCOM() As NotasFiscaisTransporteColumnNames
-        If mukNotasFiscaisTransporte Is Nothing Then mukNotasFiscaisTransporte = New NotasFiscaisTransporteColumnNames
-        Return mukNotasFiscaisTransporte
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New NotasFiscaisTransporteColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property EmpresaNf_nft As Short

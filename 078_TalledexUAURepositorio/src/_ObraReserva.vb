@@ -409,10 +409,10 @@ Public MustInherit Class _ObraReserva
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukObraReserva As ObraReservaColumnNames = Nothing
+    Private _columnNamesCOM As ObraReservaColumnNames = Nothing
     Public Function ColumnNamesCOM() As ObraReservaColumnNames
-        If mukObraReserva Is Nothing Then mukObraReserva = New ObraReservaColumnNames
-        Return mukObraReserva
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ObraReservaColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Empresa_obrv As Short

@@ -199,10 +199,10 @@ Public MustInherit Class _ParcelasMeioRecebimento
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukParcelasMeioRecebimento As ParcelasMeioRecebimentoColumnNames = Nothing
+    Private _columnNamesCOM As ParcelasMeioRecebimentoColumnNames = Nothing
     Public Function ColumnNamesCOM() As ParcelasMeioRecebimentoColumnNames
-        If mukParcelasMeioRecebimento Is Nothing Then mukParcelasMeioRecebimento = New ParcelasMeioRecebimentoColumnNames
-        Return mukParcelasMeioRecebimento
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ParcelasMeioRecebimentoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_Pmr As Long

@@ -448,10 +448,10 @@ Public MustInherit Class _PlanProd
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukPlanProd As PlanProdColumnNames = Nothing
+    Private _columnNamesCOM As PlanProdColumnNames = Nothing
     Public Function ColumnNamesCOM() As PlanProdColumnNames
-        If mukPlanProd Is Nothing Then mukPlanProd = New PlanProdColumnNames
-        Return mukPlanProd
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New PlanProdColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Empresa_ppl As Short

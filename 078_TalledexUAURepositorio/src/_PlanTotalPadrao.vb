@@ -446,10 +446,10 @@ Public MustInherit Class _PlanTotalPadrao
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukPlanTotalPadrao As PlanTotalPadraoColumnNames = Nothing
+    Private _columnNamesCOM As PlanTotalPadraoColumnNames = Nothing
     Public Function ColumnNamesCOM() As PlanTotalPadraoColumnNames
-        If mukPlanTotalPadrao Is Nothing Then mukPlanTotalPadrao = New PlanTotalPadraoColumnNames
-        Return mukPlanTotalPadrao
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New PlanTotalPadraoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_plt As Integer

@@ -161,10 +161,10 @@ Public MustInherit Class _PredPlanServOrca
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukPredPlanServOrca As PredPlanServOrcaColumnNames = Nothing
+    Private _columnNamesCOM As PredPlanServOrcaColumnNames = Nothing
     Public Function ColumnNamesCOM() As PredPlanServOrcaColumnNames
-        If mukPredPlanServOrca Is Nothing Then mukPredPlanServOrca = New PredPlanServOrcaColumnNames
-        Return mukPredPlanServOrca
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New PredPlanServOrcaColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Num_opps As Integer

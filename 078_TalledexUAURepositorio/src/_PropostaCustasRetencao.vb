@@ -104,10 +104,10 @@ Public MustInherit Class _PropostaCustasRetencao
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukPropostaCustasRetencao As PropostaCustasRetencaoColumnNames = Nothing
+    Private _columnNamesCOM As PropostaCustasRetencaoColumnNames = Nothing
     Public Function ColumnNamesCOM() As PropostaCustasRetencaoColumnNames
-        If mukPropostaCustasRetencao Is Nothing Then mukPropostaCustasRetencao = New PropostaCustasRetencaoColumnNames
-        Return mukPropostaCustasRetencao
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New PropostaCustasRetencaoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property NumPropPven_pcr As Integer

@@ -241,10 +241,10 @@ Public MustInherit Class _ProspectAcomp
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukProspectAcomp As ProspectAcompColumnNames = Nothing
+    Private _columnNamesCOM As ProspectAcompColumnNames = Nothing
     Public Function ColumnNamesCOM() As ProspectAcompColumnNames
-        If mukProspectAcomp Is Nothing Then mukProspectAcomp = New ProspectAcompColumnNames
-        Return mukProspectAcomp
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New ProspectAcompColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property NumProsp_ppa As Integer

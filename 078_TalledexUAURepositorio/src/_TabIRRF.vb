@@ -239,10 +239,10 @@ Public MustInherit Class _TabIRRF
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukTabIRRF As TabIRRFColumnNames = Nothing
+    Private _columnNamesCOM As TabIRRFColumnNames = Nothing
     Public Function ColumnNamesCOM() As TabIRRFColumnNames
-        If mukTabIRRF Is Nothing Then mukTabIRRF = New TabIRRFColumnNames
-        Return mukTabIRRF
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New TabIRRFColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Aliquota_IR As Double

@@ -161,10 +161,10 @@ Public MustInherit Class _TabIRRFDesconto
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukTabIRRFDesconto As TabIRRFDescontoColumnNames = Nothing
+    Private _columnNamesCOM As TabIRRFDescontoColumnNames = Nothing
     Public Function ColumnNamesCOM() As TabIRRFDescontoColumnNames
-        If mukTabIRRFDesconto Is Nothing Then mukTabIRRFDesconto = New TabIRRFDescontoColumnNames
-        Return mukTabIRRFDesconto
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New TabIRRFDescontoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property DataInicioVig_IRDesc As DateTime

@@ -199,10 +199,10 @@ Public MustInherit Class _TipoContaTributo
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukTipoContaTributo As TipoContaTributoColumnNames = Nothing
+    Private _columnNamesCOM As TipoContaTributoColumnNames = Nothing
     Public Function ColumnNamesCOM() As TipoContaTributoColumnNames
-        If mukTipoContaTributo Is Nothing Then mukTipoContaTributo = New TipoContaTributoColumnNames
-        Return mukTipoContaTributo
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New TipoContaTributoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Tipo_tct As Byte

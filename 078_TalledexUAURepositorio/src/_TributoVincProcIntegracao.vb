@@ -185,10 +185,10 @@ Public MustInherit Class _TributoVincProcIntegracao
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukTributoVincProcIntegracao As TributoVincProcIntegracaoColumnNames = Nothing
+    Private _columnNamesCOM As TributoVincProcIntegracaoColumnNames = Nothing
     Public Function ColumnNamesCOM() As TributoVincProcIntegracaoColumnNames
-        If mukTributoVincProcIntegracao Is Nothing Then mukTributoVincProcIntegracao = New TributoVincProcIntegracaoColumnNames
-        Return mukTributoVincProcIntegracao
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New TributoVincProcIntegracaoColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property Empresa_tvp As Short

@@ -409,10 +409,10 @@ Public MustInherit Class _UnidadeEmpreend
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukUnidadeEmpreend As UnidadeEmpreendColumnNames = Nothing
+    Private _columnNamesCOM As UnidadeEmpreendColumnNames = Nothing
     Public Function ColumnNamesCOM() As UnidadeEmpreendColumnNames
-        If mukUnidadeEmpreend Is Nothing Then mukUnidadeEmpreend = New UnidadeEmpreendColumnNames
-        Return mukUnidadeEmpreend
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New UnidadeEmpreendColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property CodTipoUnid_UnE As String

@@ -257,10 +257,10 @@ Public MustInherit Class _Vacinas
         Return MyBase.LoadFromSql(_sql, parameters)
     End Function
 
-    Private mukVacinas As VacinasColumnNames = Nothing
+    Private _columnNamesCOM As VacinasColumnNames = Nothing
     Public Function ColumnNamesCOM() As VacinasColumnNames
-        If mukVacinas Is Nothing Then mukVacinas = New VacinasColumnNames
-        Return mukVacinas
+        If _columnNamesCOM Is Nothing Then _columnNamesCOM = New VacinasColumnNames
+        Return _columnNamesCOM
     End Function
 
     Public Overridable Property NumTVac_Vac As Short
