@@ -29,8 +29,7 @@ namespace SqlServerStandIn
                 foreach (string batch in Regex.Split(script, @"^\s*GO\s*;?\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))
                 {
                     if (batch.Trim().Length == 0) continue;
-                    var vars = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
-                    if (!session.ExecuteBatch(batch, vars, new TokenWriter(), false) && session.LastError.IndexOf("already", StringComparison.OrdinalIgnoreCase) < 0)
+                    if (!session.ExecuteBatch(batch, new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase), new TokenWriter(), false) && session.LastError.IndexOf("already", StringComparison.OrdinalIgnoreCase) < 0)
                         Console.Error.WriteLine("schema: " + session.LastError);
                 }
             }

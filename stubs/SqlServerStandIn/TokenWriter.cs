@@ -239,8 +239,7 @@ namespace SqlServerStandIn
                 }
                 case ColumnKind.NVarChar:
                 {
-                    byte[] data = isNull ? null : Encoding.Unicode.GetBytes(SqlValues.ToText(value));
-                    Bytes(column, data);
+                    Bytes(column, isNull ? null : Encoding.Unicode.GetBytes(SqlValues.ToText(value)));
                     break;
                 }
                 case ColumnKind.VarBinary:
