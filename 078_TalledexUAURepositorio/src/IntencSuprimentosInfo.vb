@@ -1,5 +1,3 @@
-Imports Talledex.UAU.DAL
-
 ''' <summary>
 ''' Record of the supply intentions (IntencSuprimentos). Its callers only hold lists of it, so no
 ''' column is declared yet.

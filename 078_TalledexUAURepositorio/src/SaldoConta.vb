@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' No own members; COM reaches the inherited ones through the dual interface.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the AnexoChaveVinculo table, keyed by Constante_acv and Tabela_acv.
 ''' </summary>

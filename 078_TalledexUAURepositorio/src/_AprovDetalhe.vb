@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' The column names of the Aprov_Detalhe table, for AprovDetalheInfo.ColumnNames.
 ''' </summary>

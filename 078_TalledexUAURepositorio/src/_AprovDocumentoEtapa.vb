@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' The column names of the Aprov_Documento_Etapa table, for AprovDocumentoEtapaInfo.ColumnNames.
 ''' </summary>

@@ -1,6 +1,3 @@
-Imports System.Runtime.InteropServices
-Imports Talledex.UAU.DAL
-
 ''' <summary>
 ''' The joins of AprovEmpresa (Joins.Add, Joins("alias").Column, AddJoinCondition) and the table
 ''' name the business components join it by.

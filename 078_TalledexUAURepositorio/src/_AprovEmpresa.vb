@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the AprovEmpresa table, keyed by Empresa_ApEmp plus Num_ApEmp.
 ''' </summary>

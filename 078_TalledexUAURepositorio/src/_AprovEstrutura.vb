@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' The column names of the Aprov_Estrutura table, for AprovEstruturaInfo.ColumnNames.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ApuracaoCPRBAjustes table, keyed by Num_ApCprbA.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the AuditoriaContabilConciliacao table, keyed by NumAudc_accl plus Num_accl.
 ''' </summary>

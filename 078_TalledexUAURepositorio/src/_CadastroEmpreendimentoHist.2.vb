@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the CadastroEmpreendimentoHist table, keyed by Emp_EmpreeHist plus NumEmpree_EmpreeHist plus Num_EmpreeHist.
 ''' </summary>

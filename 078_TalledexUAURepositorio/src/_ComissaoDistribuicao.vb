@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ComissaoDistribuicao table, keyed by CodHrq_cob plus CodCargo_cob plus NumCom_cob.
 ''' </summary>

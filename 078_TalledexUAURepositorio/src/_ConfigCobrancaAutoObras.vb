@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ConfigCobrancaAutoObras table, keyed by NumCca_ccao plus Empresa_ccao plus Obra_ccao.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the DicobWeb table, keyed by Num_dcw.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the FecharEmpRhFolhaObra table, keyed by Empresa_FechObraRh plus Obra_FechObraRh plus DataFolha_FechObraRh.
 ''' </summary>

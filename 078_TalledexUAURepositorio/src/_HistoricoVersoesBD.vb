@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the HistoricoVersoesBD table, keyed by Num_hvbd.
 ''' </summary>

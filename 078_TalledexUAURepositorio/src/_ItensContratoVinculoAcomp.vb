@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ItensContratoVinculoAcomp table, keyed by NumIcv_icva plus Empresa_icva plus Contrato_icva plus CodAec_icva.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the LotesProducao table, keyed by Num_lotprod.
 ''' </summary>

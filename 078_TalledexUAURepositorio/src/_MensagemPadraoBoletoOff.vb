@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the MensagemPadraoBoletoOff table, keyed by EmpresaMbl_mpbo plus BancoMbl_mpbo plus TipoMbl_mpbo plus NumMensMbl_mpbo.
 ''' </summary>

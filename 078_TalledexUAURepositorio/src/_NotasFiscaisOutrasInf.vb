@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the NotasFiscaisOutrasInf table, keyed by Empresa_nfoi plus NumNf_nfoi plus Num_nfoi.
 ''' </summary>

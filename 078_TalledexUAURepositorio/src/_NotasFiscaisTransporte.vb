@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the NotasFiscaisTransporte table, keyed by EmpresaNf_nft plus NumNf_nft.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ObraReserva table, keyed by Empresa_obrv plus Obra_obrv.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ParcelasMeioRecebimento table, keyed by Num_Pmr.
 ''' </summary>

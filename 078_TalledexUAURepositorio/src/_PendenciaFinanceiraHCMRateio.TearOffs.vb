@@ -1,5 +1,3 @@
-Imports Talledex.UAU.DAL
-
 ''' <summary>
 ''' The aggregate tear-offs of the PendenciaFinanceiraHCMRateio columns that AggregateClause names,
 ''' and the join clause's constructor and tear-off.

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the PlanProd table, keyed by Empresa_ppl plus Obra_ppl plus Prod_ppl.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the PlanTotalPadrao table, keyed by Num_plt.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the PredPlanServOrca table, keyed by Num_opps.
 ''' </summary>

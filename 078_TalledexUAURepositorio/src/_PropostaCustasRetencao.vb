@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the PropostaCustasRetencao table, keyed by NumPropPven_pcr.
 ''' </summary>

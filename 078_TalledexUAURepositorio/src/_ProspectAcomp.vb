@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the ProspectAcomp table, keyed by NumGrlc_ppa, NumPgr_ppa, NumProsp_ppa, NumRlc_ppa and Num_ppa, in table order.
 ''' </summary>

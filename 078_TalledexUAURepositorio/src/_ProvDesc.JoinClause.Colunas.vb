@@ -1,5 +1,3 @@
-Imports Talledex.UAU.DAL
-
 ''' <summary>
 ''' The column conditions of a ProvDesc join that the business components read from the join
 ''' itself (Joins("alias").Column), each made once through the tear-off and kept by the clause.

@@ -1,5 +1,3 @@
-Imports Talledex.UAU.DAL
-
 ''' <summary>
 ''' The join clause of ProvDesc around one JoinParameter: its constructor, the tear-off that makes
 ''' the column conditions, and the result columns and conditions added by the caller.

@@ -1,7 +1,3 @@
-Imports System.Collections.Specialized
-Imports System.Runtime.InteropServices
-Imports Talledex.UAU.DAL
-
 ''' <summary>
 ''' Base entity for the SaldoConta table (the daily balance of a company's bank account, written by
 ''' GerSaldoConta), keyed by Empresa_sdcc, Banco_sdcc, Conta_sdcc and Data_sdcc.

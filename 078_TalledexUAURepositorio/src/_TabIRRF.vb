@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the TabIRRF table, keyed by DataInicioVig_IR plus Tipo_IR plus Aliquota_IR.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the TabIRRFDesconto table, keyed by DataInicioVig_IRDesc.
 ''' </summary>

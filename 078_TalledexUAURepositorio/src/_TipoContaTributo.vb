@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the TipoContaTributo table, keyed by Tipo_tct.
 ''' </summary>

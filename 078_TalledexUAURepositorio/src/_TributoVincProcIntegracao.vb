@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the TributoVincProcIntegracao table, keyed by Empresa_tvp plus NumTri_tvp plus TipoTri_tvp plus ObraProc_tvp plus NumProc_tvp plus NumParcProc_tvp.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the UnidadeEmpreend table, keyed by CodTipoUnid_UnE plus NumBloco_UnE.
 ''' </summary>

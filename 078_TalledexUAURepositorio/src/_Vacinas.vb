@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Base entity for the Vacinas table, keyed by Num_Vac plus CodPes_Vac.
 ''' </summary>
