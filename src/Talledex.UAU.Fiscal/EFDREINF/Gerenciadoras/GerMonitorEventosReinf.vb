@@ -214,13 +214,12 @@ Namespace EFDREINF.Gerenciadoras
             sql.AppendLine("WHERE LoteEventoREINF.StatusProcessamento_loevtr <> @Processado ")
             sql.AppendLine("AND LoteEventoREINF.NumLote_loevtr IN (SELECT EventoREINF.NumLote_evtr FROM EventoREINF ")
             sql.AppendLine("WHERE EventoREINF.Empresa_evtr = @Empresa ")
-            parametros.Add("@Processado", 2)
+            parametros.Add("@Processado", CInt(EnSituacaoLote.Processado))
             parametros.Add("@Empresa", empresa)
             FiltroPeriodo(sql, parametros, dataInicio, dataFim)
             sql.AppendLine(")")
 
-            Dim rs As UAUADODB.Recordset = New LoteEventoREINF().LoadSqlRecordset(sql.ToString(), parametros)
-            Return rs.EOF
+            Return New LoteEventoREINF().LoadSqlRecordset(sql.ToString(), parametros).EOF
         End Function
 
         ''' <summary>
