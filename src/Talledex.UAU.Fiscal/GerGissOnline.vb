@@ -1,11 +1,9 @@
 Imports System.Collections.Specialized
-Imports System.Data
 Imports System.IO
 Imports System.Text
 Imports Talledex.UAU.Comp
 Imports Talledex.UAU.DAL
 Imports Talledex.UAU.Fiscal.Classes
-Imports Talledex.UAU.Repositorio
 
 ''' <summary>
 ''' Builds the GissOnline file of the services taken by a company: one detail record per entry

@@ -1,5 +1,4 @@
 Imports Talledex.UAU.Comp
-Imports Talledex.UAU.Repositorio
 
 Partial Public Class GerNotaFiscalEntrada
 

@@ -1,7 +1,6 @@
 Imports System.Collections.Specialized
 Imports System.Globalization
 Imports System.Text
-Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.Fiscal.EFDREINF.Enumeradores
 Imports Talledex.UAU.Fiscal.EFDREINF.Eventos.Base
 
