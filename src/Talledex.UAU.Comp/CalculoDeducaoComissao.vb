@@ -1,6 +1,4 @@
 Imports System.Collections.Specialized
-Imports Talledex.UAU.DAL
-Imports Talledex.UAU.Repositorio
 
 ''' <summary>
 ''' Commission of a proposal item, less the share of the generated installments whose types the

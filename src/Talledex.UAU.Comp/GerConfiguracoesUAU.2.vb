@@ -1,5 +1,3 @@
-Imports Talledex.UAU.Repositorio
-
 ''' <summary>
 ''' Consultas que devolvem as próprias entidades das tabelas de configuração.
 ''' </summary>

@@ -1,6 +1,5 @@
 Imports System.Collections.Specialized
 Imports System.Text
-Imports Talledex.UAU.DAL
 
 ''' <summary>
 ''' Consulta e grava as configurações do UAU: gerais (ConfigGerais), por empresa (ConfigEmpresas)

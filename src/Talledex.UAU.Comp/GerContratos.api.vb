@@ -1,5 +1,4 @@
 Imports System.Collections.Specialized
-Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.Comp.AcompContrato
 
 Partial Public Class GerContratos

@@ -1,5 +1,3 @@
-Imports Talledex.UAU.Repositorio
-
 Partial Public Class GerContratos
 
     ''' <summary>

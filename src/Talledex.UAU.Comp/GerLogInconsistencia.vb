@@ -1,5 +1,3 @@
-Imports Talledex.UAU.Repositorio
-
 ''' <summary>
 ''' Records a row of LogInconsistencia, the log of inconsistencies found by routines and clients.
 ''' </summary>

@@ -1,5 +1,4 @@
 Imports System.Collections.Specialized
-Imports Talledex.UAU.Repositorio
 
 Partial Public Class GerMedicao
 

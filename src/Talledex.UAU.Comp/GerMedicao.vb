@@ -1,5 +1,3 @@
-Imports Talledex.UAU.Repositorio
-
 ''' <summary>
 ''' Rules of the contract measurements (table Medicoes).
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports Talledex.UAU.Repositorio
-
 ''' <summary>
 ''' Filters of the eSocial event tables (EventoPendente, EventoConfirmado), one WhereParameter each,
 ''' taken from the table's own Where and given its value, for the Load... methods that take a list.
