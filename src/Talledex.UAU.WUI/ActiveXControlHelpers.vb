@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Helpers shared by the Interop UserControls of this library (controls hosted as ActiveX
 ''' controls): colour conversion to and from OLE colours, and focus and validation wiring of the
@@ -19,9 +17,9 @@ Friend Module ActiveXControlHelpers
     ''' Called when the control loses focus: when focus went to none of its children, the active
     ''' child is cleared so that the next Enter starts from the control itself.
     ''' </summary>
-    Friend Sub HandleFocus(ByVal f As UserControl)
-        If Not f.ContainsFocus Then
-            f.ActiveControl = Nothing
+    Friend Sub HandleFocus(ByVal control As UserControl)
+        If Not control.ContainsFocus Then
+            control.ActiveControl = Nothing
         End If
     End Sub
 

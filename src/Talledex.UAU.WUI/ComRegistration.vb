@@ -7,24 +7,24 @@ Imports Microsoft.Win32
 ''' </summary>
 Friend Module ComRegistration
 
-    Friend Sub RegisterControl(ByVal t As Type)
-        Using clsid As RegistryKey = Registry.ClassesRoot.CreateSubKey("CLSID\" & t.GUID.ToString("B"))
+    Friend Sub RegisterControl(ByVal controlType As Type)
+        Using clsid As RegistryKey = Registry.ClassesRoot.CreateSubKey("CLSID\" & controlType.GUID.ToString("B"))
             clsid.CreateSubKey("Control").Close()
             Using misc As RegistryKey = clsid.CreateSubKey("MiscStatus")
                 misc.SetValue("", "131457")
             End Using
             Using typeLib As RegistryKey = clsid.CreateSubKey("TypeLib")
-                typeLib.SetValue("", System.Runtime.InteropServices.Marshal.GetTypeLibGuidForAssembly(t.Assembly).ToString("B"))
+                typeLib.SetValue("", System.Runtime.InteropServices.Marshal.GetTypeLibGuidForAssembly(controlType.Assembly).ToString("B"))
             End Using
             Using version As RegistryKey = clsid.CreateSubKey("Version")
-                Dim v As Version = t.Assembly.GetName().Version
-                version.SetValue("", v.Major & "." & v.Minor)
+                Dim assemblyVersion As Version = controlType.Assembly.GetName().Version
+                version.SetValue("", assemblyVersion.Major & "." & assemblyVersion.Minor)
             End Using
         End Using
     End Sub
 
-    Friend Sub UnregisterControl(ByVal t As Type)
-        Registry.ClassesRoot.DeleteSubKeyTree("CLSID\" & t.GUID.ToString("B"), False)
+    Friend Sub UnregisterControl(ByVal controlType As Type)
+        Registry.ClassesRoot.DeleteSubKeyTree("CLSID\" & controlType.GUID.ToString("B"), False)
     End Sub
 
 End Module
