@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using Talledex.UAU.Cobranca.Services.Fabricas;
 using Talledex.UAU.Cobranca.Services.Interfaces;
 using Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.Trinus;
 using Talledex.UAU.Cobrancas.Services.Modelos;
