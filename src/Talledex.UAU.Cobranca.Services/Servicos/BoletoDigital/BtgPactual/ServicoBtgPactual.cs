@@ -32,7 +32,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.BtgPactual
     /// </summary>
     public class ServicoBtgPactual : IServiceFactoryBoletoDigital
     {
-        private const int BANCO = 208;
+        private const int BANCO = BTGPactual.BANCO_NUMERO;
 
         private PadraoCobranca _padraoCobranca;
         private BtgPactualEmissaoCobranca _boletoCobranca;
