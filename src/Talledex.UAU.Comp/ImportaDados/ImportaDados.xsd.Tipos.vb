@@ -1,5 +1,3 @@
-Imports System.Xml.Serialization
-
 ' Types of the person import schema (ImportaDados.xsd) that the generated classes of
 ' ImportaDados.xsd.designer.vb refer to, as xsd.exe writes them, with the members the code uses.
 Namespace ImportaDados

@@ -1,9 +1,5 @@
 ' Event types of the asynchronous calls of this web reference (the …CompletedEventHandler
 ' delegates and …CompletedEventArgs classes), as the web reference generator writes them.
-Imports System
-Imports System.Web.Services
-Imports System.Web.Services.Protocols
-Imports System.Xml.Serialization
 
 Namespace SuporteNetSITE_AtuAutomatica
     

@@ -1,6 +1,5 @@
 ' Data type of the wsAtualizadorDadosUauLink web reference that
 ' ConsultarNovidadeVersaoValtevoPorTipoVersao takes, as the web reference generator writes it.
-Imports System.Xml.Serialization
 
 Namespace SuporteNetSITE_AtuAutomatica
 

@@ -1,13 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System
-Imports System.ComponentModel
-Imports System.Diagnostics
-Imports System.Web.Services
-Imports System.Web.Services.Protocols
-Imports System.Xml.Serialization
-
 ' Client of the support site's wsNovidade web service (the version news of a module), as the web
 ' reference generator writes it, with the two operations the code calls.
 Namespace SuporteNetSITE_NovidadeVersao

@@ -1,6 +1,5 @@
 ' Data type of the TWW ReluzCap web reference that BuscaSMSMONaoLidoQuant returns, as the web
 ' reference generator writes it; no caller reads its members.
-Imports System.Xml.Serialization
 
 Namespace TWW
 

@@ -1,7 +1,6 @@
 ' Data types of the Correios web reference (AtendeClienteService) that its operations take and
 ' return, as the web reference generator writes them; only the members the code reads are listed
 ' (the enums name one value each: no caller passes or reads one).
-Imports System.Xml.Serialization
 
 Namespace WSCorreios
     

@@ -1,7 +1,6 @@
 ' Types of the SPC Brasil web reference (WCF client SpcWebServiceClient): the service contract,
 ' its request and response messages and the data types they carry, as the service reference
 ' generator writes them, with the members the code sets or reads.
-Imports System.Xml.Serialization
 
 Namespace WebServiceSpcBrasil
     
