@@ -249,16 +249,16 @@ Namespace UAU.DAL
             Dim list As New List(Of Object)
             If parameters IsNot Nothing Then
                 For Each entry As DictionaryEntry In parameters
-                    Dim p As UAUADODB.Parameter
+                    Dim parameter As UAUADODB.Parameter
                     If TypeOf entry.Key Is UAUADODB.Parameter Then
-                        p = CType(entry.Key, UAUADODB.Parameter)
-                        p.Value = If(entry.Value, DBNull.Value)
+                        parameter = CType(entry.Key, UAUADODB.Parameter)
+                        parameter.Value = If(entry.Value, DBNull.Value)
                     ElseIf TypeOf entry.Value Is UAUADODB.Parameter Then
-                        p = CType(entry.Value, UAUADODB.Parameter)
+                        parameter = CType(entry.Value, UAUADODB.Parameter)
                     Else
-                        p = CreateIDataParameter(CStr(entry.Key), If(entry.Value, DBNull.Value))
+                        parameter = CreateIDataParameter(CStr(entry.Key), If(entry.Value, DBNull.Value))
                     End If
-                    list.Add(p)
+                    list.Add(parameter)
                 Next
             End If
 
@@ -419,7 +419,6 @@ Namespace UAU.DAL
         ''' it to refuse.
         ''' </summary>
         Public Overridable Sub Update(Optional ByVal habilitaResyncCommand As Boolean = False)
-            Dim habilitaResync As Boolean = habilitaResyncCommand
             If Not IsOpen Then Return
             Dim tx As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
             Dim filter As Object = _view.Filter
@@ -439,7 +438,7 @@ Namespace UAU.DAL
                         cmd = GetUpdateCommand()
                     End If
                     ExecuteCommand(ComValoresDaLinha(cmd))
-                    If habilitaResync AndAlso (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
+                    If habilitaResyncCommand AndAlso (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
                         ' The insert hands the new identity back in its output parameter; the row is read back by it.
                         If GetIdentityField() <> "" Then _view.Fields(GetIdentityField()).Value = cmd.Parameters("@" & GetIdentityField()).Value
                         Resync()
@@ -570,8 +569,8 @@ Namespace UAU.DAL
         End Function
 
         Public Function IsColumnNull(ByVal columnName As String) As Boolean
-            Dim v As Object = DefaultView.Fields(columnName).Value
-            Return v Is Nothing OrElse TypeOf v Is DBNull
+            Dim value As Object = DefaultView.Fields(columnName).Value
+            Return value Is Nothing OrElse TypeOf value Is DBNull
         End Function
 
         Public Sub SetColumnNull(ByVal columnName As String)
@@ -596,9 +595,9 @@ Namespace UAU.DAL
         End Sub
 
         Private Shared Function Read(ByVal field As UAUADODB.Field) As Object
-            Dim v As Object = field.Value
-            If TypeOf v Is DBNull Then Return Nothing
-            Return v
+            Dim value As Object = field.Value
+            If TypeOf value Is DBNull Then Return Nothing
+            Return value
         End Function
 
         Private Shared Sub Write(ByVal field As UAUADODB.Field, ByVal value As Object)
@@ -607,8 +606,8 @@ Namespace UAU.DAL
 
         ' A null column reads as the type's default value; the s_ properties check IsColumnNull.
         Protected Function GetString(ByVal field As UAUADODB.Field) As String
-            Dim v As Object = Read(field)
-            Return If(v Is Nothing, Nothing, CStr(v))
+            Dim value As Object = Read(field)
+            Return If(value Is Nothing, Nothing, CStr(value))
         End Function
         Protected Sub SetString(ByVal field As UAUADODB.Field, ByVal value As String)
             Write(field, value)
@@ -675,8 +674,8 @@ Namespace UAU.DAL
         End Sub
 
         Private Shared Function AsString(ByVal field As UAUADODB.Field) As String
-            Dim v As Object = Read(field)
-            Return If(v Is Nothing, String.Empty, Convert.ToString(v))
+            Dim value As Object = Read(field)
+            Return If(value Is Nothing, String.Empty, Convert.ToString(value))
         End Function
         Protected Function GetStringAsString(ByVal field As UAUADODB.Field) As String
             Return AsString(field)

@@ -239,8 +239,7 @@ Namespace UAU.DAL
         ''' conjuction ("AND" or "OR") unless a filter names its own.
         ''' </summary>
         Public Overridable Function Load(Optional ByVal conjuction As String = "AND") As Boolean
-            Dim cmd As UAUADODB.Command = BuildCommand(GenerateSQL(conjuction))
-            Return _entity.LoadFromCommand(cmd)
+            Return _entity.LoadFromCommand(BuildCommand(GenerateSQL(conjuction)))
         End Function
 
         Public Overridable Function Load(ByVal conjuction As WhereParameter.Conj) As Boolean
@@ -605,23 +604,23 @@ Namespace UAU.DAL
             End If
             Dim baseName As String = If(wp.Param IsNot Nothing AndAlso Not String.IsNullOrEmpty(wp.Param.Name), wp.Param.Name.TrimStart("@"c), "p")
             If Not IsPlainName(baseName) Then baseName = "p"
-            Dim p As New UAUADODB.Parameter
-            p.Name = "@" & baseName & "_w" & params.Count.ToString()
+            Dim parameter As New UAUADODB.Parameter
+            parameter.Name = "@" & baseName & "_w" & params.Count.ToString()
             If wp.Param IsNot Nothing Then
-                p.Type = wp.Param.Type
-                p.Size = wp.Param.Size
-                p.Precision = wp.Param.Precision
-                p.NumericScale = wp.Param.NumericScale
+                parameter.Type = wp.Param.Type
+                parameter.Size = wp.Param.Size
+                parameter.Precision = wp.Param.Precision
+                parameter.NumericScale = wp.Param.NumericScale
             End If
             ' A LIKE pattern is text, whatever the type of the column it is matched with.
             If {WhereParameter.Operand.Like_, WhereParameter.Operand.NotLike, WhereParameter.Operand.Any_LIKE, WhereParameter.Operand.LikeStart,
-                WhereParameter.Operand.Ilike}.Contains(wp.Operator) AndAlso Not IsTextType(p.Type) Then p.Type = UAUADODB.DataTypeEnum.adVarChar
-            If value IsNot Nothing AndAlso TypeOf value Is String AndAlso CStr(value).Length > p.Size Then
-                p.Size = CStr(value).Length
+                WhereParameter.Operand.Ilike}.Contains(wp.Operator) AndAlso Not IsTextType(parameter.Type) Then parameter.Type = UAUADODB.DataTypeEnum.adVarChar
+            If value IsNot Nothing AndAlso TypeOf value Is String AndAlso CStr(value).Length > parameter.Size Then
+                parameter.Size = CStr(value).Length
             End If
-            p.Value = If(value Is Nothing, CObj(DBNull.Value), value)
-            params.Add(p)
-            Return p.Name
+            parameter.Value = If(value Is Nothing, CObj(DBNull.Value), value)
+            params.Add(parameter)
+            Return parameter.Name
         End Function
 
         Private Function JoinsText(ByVal params As List(Of UAUADODB.Parameter)) As String
