@@ -1,4 +1,3 @@
-Imports System.Text
 Imports Talledex.UAU.Comp
 Imports Talledex.UAU.DAL
 Imports Talledex.UAU.Repositorio
