@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 Namespace DTOs
 ''' <summary>
 ''' One commission of a sale in the sales assistant: who receives it, the amount and its
