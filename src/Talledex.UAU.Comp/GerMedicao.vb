@@ -209,7 +209,7 @@ Public Class GerMedicao
         objUsrLot.Query.Load("AND")
         If objUsrLot.RowCount > 0 Then
             departamento = CStr(objUsrLot.GetColumn(UsrLot.ColumnNames.Depto_ul))
-            cargo = CStr(objUsrLot.GetColumn(UsrLot.ColumnNames.Cargo_ul) & "")
+            cargo = objUsrLot.GetColumn(UsrLot.ColumnNames.Cargo_ul) & ""
         End If
     End Sub
 
