@@ -1277,8 +1277,8 @@ Public Class GerPlanejamento
         Dim parametros As New System.Collections.Specialized.ListDictionary
         Dim codigos As New List(Of String)
         Try
-            For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(insumos, "'((?:[^']|'')*)'")
-                codigos.Add(m.Groups(1).Value.Replace("''", "'"))
+            For Each achado As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(insumos, "'((?:[^']|'')*)'")
+                codigos.Add(achado.Groups(1).Value.Replace("''", "'"))
             Next
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_ins", SqlDbType.SmallInt), empresa)
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_ins", SqlDbType.VarChar, 10), obra)

@@ -5,7 +5,7 @@ Namespace VendasReceitas
     ''' </summary>
     Public Interface ITotalizadoresReceitasConsolidadas
         Function BuscarConsultaPorNome(ByVal NomeMetodo As String, ByVal NomeAlias As String) As String
-        Function BuscarConsultaPorNome(ByRef InstaciaClasse As Object, ByVal NomeMetodo As String, ByVal NomeAlias As String) As String
+        Function BuscarConsultaPorNome(ByRef InstanciaClasse As Object, ByVal NomeMetodo As String, ByVal NomeAlias As String) As String
         Function BuscarConsultaPorNome(ByVal NomeMetodo As String, ByVal NomeAlias As String, ByVal LocalClasse As TotalizadoresReceitasConsolidadas.enDLLCOMPUAU, ByVal NomeNameSpace As String, ByVal NomeClasse As String) As String
     End Interface
 

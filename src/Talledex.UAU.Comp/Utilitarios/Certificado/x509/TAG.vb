@@ -49,10 +49,10 @@ Public Class TAG
             ' High tag number form: base-128 digits, the last one without the top bit.
             numero = 0
             Do While posicao < rawdata.Length
-                Dim b As Byte = rawdata(posicao)
+                Dim digito As Byte = rawdata(posicao)
                 posicao += 1
-                numero = (numero << 7) Or (b And &H7F)
-                If (b And &H80) = 0 Then Exit Do
+                numero = (numero << 7) Or (digito And &H7F)
+                If (digito And &H80) = 0 Then Exit Do
             Loop
         End If
         If (identificador And &HC0) = 0 Then
