@@ -32,8 +32,7 @@ namespace VelraVio.Model
         /// </summary>
         public static void AbrirArquivoConfig()
         {
-            string texto = File.ReadAllText(CompiladorHelpers.SISTEMA_PathConfig, CompiladorHelpers.SISTEMA_EncoderArquivos);
-            CompiladorHelpers.SISTEMA_Configuracao = JsonConvert.DeserializeObject<Config>(texto);
+            CompiladorHelpers.SISTEMA_Configuracao = JsonConvert.DeserializeObject<Config>(File.ReadAllText(CompiladorHelpers.SISTEMA_PathConfig, CompiladorHelpers.SISTEMA_EncoderArquivos));
         }
 
         /// <summary>
