@@ -6,8 +6,7 @@ Partial Public Class VendaController
     ''' Sales calculation for the authenticated user. The caller owns the returned instance and must dispose it.
     ''' </summary>
     Friend Function CriarInstanciaCalculoVendas() As UAU.VendasProxy.CalculoVendas
-        Dim ambienteDll As New UAU.VendasProxy.AmbienteDllVendas(AutenticadorHandler.UsuarioAutenticado.ToUpper, True)
-        Return New UAU.VendasProxy.CalculoVendas(ambienteDll)
+        Return New UAU.VendasProxy.CalculoVendas(New UAU.VendasProxy.AmbienteDllVendas(AutenticadorHandler.UsuarioAutenticado.ToUpper, True))
     End Function
 
     ''' <summary>
