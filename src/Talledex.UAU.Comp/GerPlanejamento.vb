@@ -507,7 +507,7 @@ Public Class GerPlanejamento
                 .Add(Repositorio.SiPend.Parameters.PlMes_si, CDate(mes))
             End With
             With strSQL
-                If g1g2 = 1 Then
+                If g1g2 = Enumeradores.TipoControleInsumo.Quantidade Then
                     .Append("SELECT ISNULL(SUM(Qdade_si), 0) AS TotalSi FROM SiPend ")
                 Else
                     .Append("SELECT ISNULL(SUM(Qdade_si * Preco_si), 0) AS TotalSi FROM SiPend ")
