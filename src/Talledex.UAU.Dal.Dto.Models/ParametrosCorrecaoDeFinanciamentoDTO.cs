@@ -1,6 +1,5 @@
 using Talledex.UAU.Dal.Interfaces;
 using Talledex.UAU.Dal.Interfaces.Dto;
-using Talledex.UAU.Helpers.Estruturas;
 using System;
 
 namespace Talledex.UAU.Dal.Dto.Models

@@ -1,5 +1,3 @@
-using Dapper;
-using Talledex.UAU.Dal.Interfaces;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using System;
 using Talledex.UAU.Dal.Dapper.Attributes;

@@ -1,10 +1,7 @@
-using Dapper;
-using Talledex.UAU.Dal.Interfaces;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using System;
 using System.Collections.Generic;
 using System.Runtime.Serialization;
-using Talledex.UAU.Dal.Dapper.Attributes;
 
 namespace Talledex.UAU.Dal.Dto.Models
 {

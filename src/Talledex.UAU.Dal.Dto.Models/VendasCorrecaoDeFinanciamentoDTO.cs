@@ -1,8 +1,5 @@
-using static Talledex.UAU.Helpers.Enums;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using System;
-using Talledex.UAU.Dal.Dapper.Attributes;
-using Talledex.UAU.Dal.Interfaces;
 
 namespace Talledex.UAU.Dal.Dto.Models
 {

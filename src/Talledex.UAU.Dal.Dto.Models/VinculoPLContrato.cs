@@ -1,10 +1,4 @@
-using Dapper;
-using Talledex.UAU.Dal.Interfaces;
-using Talledex.UAU.Dal.Entity;
 using Talledex.UAU.Dal.Interfaces.Dto;
-using Talledex.UAU.Dal.Dapper.Attributes;
-using Newtonsoft.Json;
-using static Talledex.UAU.Helpers.Enums;
 
 namespace Talledex.UAU.Dal.Dto.Models
 {

@@ -1,5 +1,3 @@
-using Talledex.UAU.Dal.Dapper.Attributes;
-using Talledex.UAU.Dal.Interfaces;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using System;
 
