@@ -1,4 +1,3 @@
-using System;
 using System.Runtime.Serialization;
 using Talledex.UAU.Dal.Dapper.Attributes;
 using Talledex.UAU.Dal.Interfaces.Entity;
