@@ -1,10 +1,5 @@
 namespace Talledex.UAU.ContratosVendas.AppServices.SuporteNet_Empresa
 {
-    using System;
-    using System.ComponentModel;
-    using System.Web.Services;
-    using System.Web.Services.Protocols;
-
     /// <summary>
     /// Client of the support site's company web service (web reference SuporteNet_Empresa). Its
     /// address is the setting UAU_ContratosVendas_AppServices_SuporteNet_Empresa_Empresa. Only the
