@@ -4,7 +4,6 @@
 using System.IO;
 using System.Net;
 using Amazon.Runtime;
-using Amazon.S3;
 
 namespace Amazon.S3
 {

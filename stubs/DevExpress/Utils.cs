@@ -1,5 +1,4 @@
 // Stands in for DevExpress.Utils, DevExpress.LookAndFeel, DevExpress.Data and DevExpress.XtraLayout (WinForms side).
-using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;

@@ -5,7 +5,6 @@
 // and licence ones among them, is refused with a SOAP fault.
 using System;
 using System.Collections.Generic;
-using System.IO;
 using System.Linq;
 using System.Net;
 using System.Text;
