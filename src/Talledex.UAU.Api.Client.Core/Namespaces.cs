@@ -20,5 +20,5 @@ namespace Talledex.UAU.Api.Client.Core.Servicos.Middlewares.LogevsMiddleware { i
 
 namespace Talledex.UAU.Api.Client.Core.Servicos.Middlewares.LogevsMiddleware.LogevsModels { internal static class NamespaceLogevsModels { } }
 
-// The name of the library without its first part, as 036 imports it.
+// The name of the library without its first part, as Talledex.UAU.Cobranca.Services imports it.
 namespace UAU.Api.Client.Core { internal static class NamespaceUAUApiClientCore { } }

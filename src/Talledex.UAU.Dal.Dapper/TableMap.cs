@@ -126,7 +126,7 @@ namespace Talledex.UAU.Dal.Dapper
 
         /// <summary>
         /// The property carries the attribute, or, on a class, the property of the same name of one
-        /// of the data interfaces it implements does (the entities of 074 mark their keys there).
+        /// of the data interfaces it implements does (the entity models mark their keys there).
         /// </summary>
         private static bool IsMarked(Type type, PropertyInfo property, Type attribute)
         {
