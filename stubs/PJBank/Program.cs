@@ -1,4 +1,4 @@
-// Stands in for the PJBank payment intermediary's HTTP API where 036's ServicoPJBank.ImpressaoCarneIntermediarioDigital
+// Stands in for the PJBank payment intermediary's HTTP API where ServicoPJBank.ImpressaoCarneIntermediarioDigital
 // reaches it (appSettings PJBankUrl): POST recebimentos/{credencial}/transacoes/lotes with the X-CHAVE header and the
 // form fields formato=carne and pedido_numero[] (one per slip) answers {"status":"ok","linkBoleto":…}, a link made from
 // the credential and the slips sent; GET on that link answers the booklet, a PDF listing those slips. A request

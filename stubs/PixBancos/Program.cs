@@ -1,4 +1,4 @@
-// Stands in for the banks' Pix APIs: the Itaú Pix charge API as 036's ServicoItau calls it, over plain HTTP on
+// Stands in for the banks' Pix APIs: the Itaú Pix charge API as ServicoItau calls it, over plain HTTP on
 // 127.0.0.1 (the addresses come from table PixApiCob, so a row names this server's paths):
 //   POST /oauth/token          client credentials (form) -> access_token, expires_in
 //   PUT  /cob/{txid}           an immediate charge -> the charge, status ATIVA (open, unpaid)

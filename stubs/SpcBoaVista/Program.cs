@@ -1,4 +1,4 @@
-// Stands in for the SPC Boa Vista credit bureau's TCP service, as 004's GerIntegracaoSPC.EnviarParcelaSPC reaches it
+// Stands in for the SPC Boa Vista credit bureau's TCP service, as GerIntegracaoSPC.EnviarParcelaSPC reaches it
 // (the address and port of the IntegracaoConfig row): the client writes one fixed-width record (the Integra layout,
 // or the Sophus SCPC/SPJ layouts) and reads one answer, the record's own fields with the two-character return code at
 // the layout's return offset and 79 characters of message after it. The code is worked out from the record: "00" for

@@ -1,5 +1,5 @@
-// Stands in for the maker's support site's web service (SOAP 1.1, document/literal, wrapped), as 004's
-// wsAtualizadorDadosUauLink and wsUsuarioLink proxies and 043's wsAtualizadorDadosUauLink proxy call it:
+// Stands in for the maker's support site's web service (SOAP 1.1, document/literal, wrapped), as Talledex.UAU.Comp's
+// wsAtualizadorDadosUauLink and wsUsuarioLink proxies and UAUApi's wsAtualizadorDadosUauLink proxy call it:
 // an HttpListener on 127.0.0.1 (--port) that answers the operations the API's jobs call. It keeps the site
 // users written to it and the usage logs sent to it while it runs. Every other operation, the registration
 // and licence ones among them, is refused with a SOAP fault.
