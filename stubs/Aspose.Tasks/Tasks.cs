@@ -243,9 +243,9 @@ namespace Aspose.Tasks
             stack.Push(RootTask);
             while (stack.Count > 0)
             {
-                var t = stack.Pop();
-                yield return t;
-                for (int i = t.Children.Count - 1; i >= 0; i--) stack.Push(t.Children[i]);
+                var task = stack.Pop();
+                yield return task;
+                for (int i = task.Children.Count - 1; i >= 0; i--) stack.Push(task.Children[i]);
             }
         }
 
