@@ -53,13 +53,13 @@ namespace C1.C1Zip
             byte[] data = pending.ToArray();
             using (var deflate = new DeflateStream(baseStream, CompressionMode.Compress, true))
                 deflate.Write(data, 0, data.Length);
-            uint a = 1, b = 0;
-            foreach (byte d in data)
+            uint sum = 1, sumOfSums = 0;
+            foreach (byte value in data)
             {
-                a = (a + d) % 65521;
-                b = (b + a) % 65521;
+                sum = (sum + value) % 65521;
+                sumOfSums = (sumOfSums + sum) % 65521;
             }
-            uint adler = (b << 16) | a;
+            uint adler = (sumOfSums << 16) | sum;
             baseStream.WriteByte((byte)(adler >> 24));
             baseStream.WriteByte((byte)(adler >> 16));
             baseStream.WriteByte((byte)(adler >> 8));
@@ -94,10 +94,10 @@ namespace C1.C1Zip
             inflate = new DeflateStream(source, CompressionMode.Decompress, true);
         }
 
-        private static Stream Copy(Stream s)
+        private static Stream Copy(Stream stream)
         {
             var ms = new MemoryStream();
-            s.CopyTo(ms);
+            stream.CopyTo(ms);
             ms.Position = 0;
             return ms;
         }
