@@ -129,8 +129,8 @@ namespace GrapeCity.ActiveReports
                 if (!(control is TextControl text) || string.IsNullOrEmpty(text.DataField) || !Fields.Contains(text.DataField)
                     || (summary != SummaryType.None && summary != SummaryType.SubTotal)) continue;
                 text.Value = summary == SummaryType.SubTotal ? box.Sum : Fields[text.DataField].Value;
-                text.Text = text.Value is IFormattable f && !string.IsNullOrEmpty(box?.OutputFormat)
-                    ? f.ToString(box.OutputFormat, null) : Convert.ToString(text.Value);
+                text.Text = text.Value is IFormattable formattable && !string.IsNullOrEmpty(box?.OutputFormat)
+                    ? formattable.ToString(box.OutputFormat, null) : Convert.ToString(text.Value);
             }
             section.OnFormat();
             if (!section.Visible) return;
@@ -167,9 +167,9 @@ namespace GrapeCity.ActiveReports
     {
         public Field Add(string name)
         {
-            var f = Held(name);
-            if (f == null) Add(f = new Field(name));
-            return f;
+            var field = Held(name);
+            if (field == null) Add(field = new Field(name));
+            return field;
         }
 
         public Field this[string name] => Add(name);
