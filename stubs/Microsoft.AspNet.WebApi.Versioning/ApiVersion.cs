@@ -56,25 +56,25 @@ namespace Microsoft.Web.Http
             var text = new StringBuilder();
             for (var i = 0; i < format.Length;)
             {
-                var c = format[i];
-                if (c == '\'')
+                var character = format[i];
+                if (character == '\'')
                 {
                     var end = format.IndexOf('\'', i + 1);
                     if (end < 0) end = format.Length;
                     text.Append(format, i + 1, end - i - 1);
                     i = end + 1;
                 }
-                else if (c == 'V')
+                else if (character == 'V')
                 {
-                    var n = 0;
-                    while (i < format.Length && format[i] == 'V') { n++; i++; }
-                    if (n >= 3) text.Append(UrlForm());
-                    else if (n == 2) text.Append('v').Append(UrlForm());
+                    var count = 0;
+                    while (i < format.Length && format[i] == 'V') { count++; i++; }
+                    if (count >= 3) text.Append(UrlForm());
+                    else if (count == 2) text.Append('v').Append(UrlForm());
                     else text.Append(MajorVersion.ToString(CultureInfo.InvariantCulture));
                 }
                 else
                 {
-                    text.Append(c);
+                    text.Append(character);
                     i++;
                 }
             }
