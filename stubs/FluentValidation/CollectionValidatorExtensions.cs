@@ -55,8 +55,8 @@ namespace FluentValidation
             {
                 if (item != null)
                 {
-                    foreach (var f in validator.Validate(item).Errors)
-                        failures.Add(new ValidationFailure(context.PropertyName + "[" + index + "]." + f.PropertyName, f.ErrorMessage, f.AttemptedValue));
+                    foreach (var failure in validator.Validate(item).Errors)
+                        failures.Add(new ValidationFailure(context.PropertyName + "[" + index + "]." + failure.PropertyName, failure.ErrorMessage, failure.AttemptedValue));
                 }
                 index++;
             }
