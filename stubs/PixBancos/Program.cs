@@ -151,9 +151,9 @@ namespace PixBancos
                 Campo("58", "BR") + Campo("59", cobranca.Value<string>("chave") ?? "") + Campo("60", "BRASIL") +
                 Campo("62", Campo("05", "***")) + "6304";
             ushort crc = 0xFFFF;
-            foreach (var b in Encoding.UTF8.GetBytes(texto))
+            foreach (var octeto in Encoding.UTF8.GetBytes(texto))
             {
-                crc ^= (ushort)(b << 8);
+                crc ^= (ushort)(octeto << 8);
                 for (var i = 0; i < 8; i++) crc = (crc & 0x8000) != 0 ? (ushort)((crc << 1) ^ 0x1021) : (ushort)(crc << 1);
             }
             return texto + crc.ToString("X4");
