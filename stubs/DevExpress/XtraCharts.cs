@@ -150,12 +150,12 @@ namespace DevExpress.XtraCharts
         private Bitmap Blank()
         {
             var bmp = new Bitmap(Math.Max(Width, 1), Math.Max(Height, 1));
-            using (var g = Graphics.FromImage(bmp)) g.Clear(Color.White);
+            using (var graphics = Graphics.FromImage(bmp)) graphics.Clear(Color.White);
             return bmp;
         }
 
-        public void ExportToImage(string filePath, ImageFormat format) { using (var b = Blank()) b.Save(filePath, format); }
-        public void ExportToImage(Stream stream, ImageFormat format) { using (var b = Blank()) b.Save(stream, format); }
+        public void ExportToImage(string filePath, ImageFormat format) { using (var image = Blank()) image.Save(filePath, format); }
+        public void ExportToImage(Stream stream, ImageFormat format) { using (var image = Blank()) image.Save(stream, format); }
         public void ExportToPdf(string filePath) => StandIns.PlainPdf.Write(filePath);
         public void ExportToHtml(string filePath) => File.WriteAllText(filePath, "<html><body></body></html>");
         public void ExportToXls(string filePath) => File.WriteAllBytes(filePath, new byte[0]);

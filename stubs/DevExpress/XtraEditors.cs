@@ -47,7 +47,7 @@ namespace DevExpress.XtraEditors
         public Image ExportToImage()
         {
             var bmp = new Bitmap(Math.Max(Width, 1), Math.Max(Height, 1));
-            using (var g = Graphics.FromImage(bmp)) g.Clear(Color.White);
+            using (var graphics = Graphics.FromImage(bmp)) graphics.Clear(Color.White);
             return bmp;
         }
     }

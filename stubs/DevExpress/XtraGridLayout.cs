@@ -52,9 +52,9 @@ namespace DevExpress.XtraGrid.Views.Layout
 
         public void Reset()
         {
-            foreach (var a in new[] { Card, CardCaption, FieldCaption, FieldEditingValue, FieldValue, FilterCloseButton, FilterPanel,
+            foreach (var appearance in new[] { Card, CardCaption, FieldCaption, FieldEditingValue, FieldValue, FilterCloseButton, FilterPanel,
                 FocusedCardCaption, HeaderPanel, HideSelectionCardCaption, SelectedCardCaption, SelectionFrame, SeparatorLine, ViewBackground, ViewCaption })
-                a.Reset();
+                appearance.Reset();
         }
     }
 

@@ -85,24 +85,24 @@ namespace DevExpress.XtraRichEdit.API.Native
 
         internal DocumentPosition Track(int offset, bool stickRight)
         {
-            var p = new DocumentPosition(this, Math.Max(0, Math.Min(offset, Box.TextLength)), stickRight);
-            anchors.Add(new WeakReference<DocumentPosition>(p));
-            return p;
+            var position = new DocumentPosition(this, Math.Max(0, Math.Min(offset, Box.TextLength)), stickRight);
+            anchors.Add(new WeakReference<DocumentPosition>(position));
+            return position;
         }
 
         // Moves the positions after an edit at offset: count > 0 characters inserted, count < 0 deleted.
         private void Shift(int offset, int count, bool moveAtOffset)
         {
             anchors.RemoveAll(w => !w.TryGetTarget(out _));
-            foreach (var w in anchors)
+            foreach (var anchor in anchors)
             {
-                if (!w.TryGetTarget(out var p)) continue;
+                if (!anchor.TryGetTarget(out var position)) continue;
                 if (count >= 0)
                 {
-                    if (p.Offset > offset || (p.Offset == offset && (p.StickRight || moveAtOffset))) p.Offset += count;
+                    if (position.Offset > offset || (position.Offset == offset && (position.StickRight || moveAtOffset))) position.Offset += count;
                 }
-                else if (p.Offset > offset - count) p.Offset += count;
-                else if (p.Offset > offset) p.Offset = offset;
+                else if (position.Offset > offset - count) position.Offset += count;
+                else if (position.Offset > offset) position.Offset = offset;
             }
         }
 
@@ -167,8 +167,8 @@ namespace DevExpress.XtraRichEdit.API.Native
             var found = new List<DocumentRange>();
             if (regex.ToString().Length == 0) return found;
             string text = Box.Text;
-            foreach (Match m in regex.Matches(text.Substring(start, Math.Min(length, text.Length - start))))
-                if (m.Length > 0) found.Add(new DocumentRange(this, start + m.Index, m.Length));
+            foreach (Match match in regex.Matches(text.Substring(start, Math.Min(length, text.Length - start))))
+                if (match.Length > 0) found.Add(new DocumentRange(this, start + match.Index, match.Length));
             return found;
         }
 
