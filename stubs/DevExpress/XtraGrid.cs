@@ -211,8 +211,7 @@ namespace DevExpress.XtraGrid.Views.Base
             if (row == null) return;
             if (row is DataRowView drv) drv[fieldName] = value ?? DBNull.Value;
             else TypeDescriptor.GetProperties(row).Find(fieldName, true)?.SetValue(row, value);
-            GridColumn column = Columns[fieldName];
-            CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(rowHandle, column, value));
+            CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(rowHandle, Columns[fieldName], value));
         }
 
         public void SetRowCellValue(int rowHandle, GridColumn column, object value) => SetRowCellValue(rowHandle, column.FieldName, value);

@@ -394,8 +394,7 @@ namespace DevExpress.XtraRichEdit.API.Native
         // A new empty row under row index, with as many cells as that row.
         public TableRow InsertAfter(int index)
         {
-            int offset = this[index].LastCell.Range.End.Offset + 1;
-            var row = table.LayRow(offset, this[index].Cells.Count);
+            var row = table.LayRow(this[index].LastCell.Range.End.Offset + 1, this[index].Cells.Count);
             Insert(index + 1, row);
             return row;
         }
@@ -505,8 +504,7 @@ namespace DevExpress.XtraRichEdit.Commands
         public override void Execute()
         {
             var document = Control.Document;
-            var range = document.InsertText(document.CaretPosition, text);
-            document.CaretPosition = range.End;
+            document.CaretPosition = document.InsertText(document.CaretPosition, text).End;
         }
     }
 
