@@ -55,14 +55,14 @@ namespace Talledex.UAU.Dal.Dapper
             // stands alone; several [Key] properties are a composite key supplied by the caller.
             var identityCount = properties.Count(p => IsMarked(type, p, typeof(KeyAttribute)));
 
-            this.Columns = properties.Select(p =>
+            this.Columns = properties.Select(property =>
             {
                 KeyType? keyType = null;
-                if (IsMarked(type, p, typeof(ExplicitKeyAttribute)))
+                if (IsMarked(type, property, typeof(ExplicitKeyAttribute)))
                     keyType = Enums.KeyType.Explicit;
-                else if (IsMarked(type, p, typeof(KeyAttribute)))
+                else if (IsMarked(type, property, typeof(KeyAttribute)))
                     keyType = identityCount == 1 ? Enums.KeyType.Identity : Enums.KeyType.Explicit;
-                return new ColumnMap(p, keyType);
+                return new ColumnMap(property, keyType);
             }).ToArray();
         }
 
@@ -114,12 +114,12 @@ namespace Talledex.UAU.Dal.Dapper
 
             var seen = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
             var result = new List<PropertyInfo>();
-            foreach (var p in all)
+            foreach (var property in all)
             {
-                if (!p.CanRead || p.GetIndexParameters().Length > 0 || !IsColumnType(p.PropertyType))
+                if (!property.CanRead || property.GetIndexParameters().Length > 0 || !IsColumnType(property.PropertyType))
                     continue;
-                if (seen.Add(p.Name))
-                    result.Add(p);
+                if (seen.Add(property.Name))
+                    result.Add(property);
             }
             return result;
         }
