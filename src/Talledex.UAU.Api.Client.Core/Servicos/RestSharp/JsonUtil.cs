@@ -58,19 +58,19 @@ namespace Talledex.UAU.Api.Client.Core.Servicos.RestSharp
             // ResponseToken...) is taken.
             private static Type Implementacao(Type tipo)
             {
-                return Implementacoes.GetOrAdd(tipo, t =>
+                return Implementacoes.GetOrAdd(tipo, tipoPedido =>
                 {
-                    var assemblies = new[] { t.Assembly }.Concat(AppDomain.CurrentDomain.GetAssemblies().Where(a => a != t.Assembly && !a.IsDynamic));
+                    var assemblies = new[] { tipoPedido.Assembly }.Concat(AppDomain.CurrentDomain.GetAssemblies().Where(a => a != tipoPedido.Assembly && !a.IsDynamic));
                     foreach (var assembly in assemblies)
                     {
                         Type[] tipos;
                         try { tipos = assembly.GetTypes(); }
                         catch (System.Reflection.ReflectionTypeLoadException ex) { tipos = ex.Types.Where(x => x != null).ToArray(); }
                         var candidatos = tipos.Where(x => x.IsClass && !x.IsAbstract && !x.ContainsGenericParameters
-                                                          && t.IsAssignableFrom(x) && x.GetConstructor(Type.EmptyTypes) != null).ToList();
+                                                          && tipoPedido.IsAssignableFrom(x) && x.GetConstructor(Type.EmptyTypes) != null).ToList();
                         if (candidatos.Count > 0)
                         {
-                            string nome = t.IsInterface && t.Name.StartsWith("I") ? t.Name.Substring(1) : t.Name;
+                            string nome = tipoPedido.IsInterface && tipoPedido.Name.StartsWith("I") ? tipoPedido.Name.Substring(1) : tipoPedido.Name;
                             return candidatos.FirstOrDefault(x => x.Name.StartsWith(nome)) ?? candidatos[0];
                         }
                     }
