@@ -30,8 +30,8 @@ namespace ParcelasTemp
             using (var conexao = new SqlConnection(Conexao))
             using (var comando = new SqlCommand(sql, conexao))
             {
-                foreach (var p in parametros)
-                    comando.Parameters.AddWithValue(p.Key, p.Value);
+                foreach (var parametro in parametros)
+                    comando.Parameters.AddWithValue(parametro.Key, parametro.Value);
                 conexao.Open();
                 return executar(comando);
             }
@@ -48,9 +48,9 @@ namespace ParcelasTemp
         /// <summary>The filter of the sales "empresa-obra/venda,…" on the columns given, each value a parameter.</summary>
         static string Vendas(string vendas, string empresa, string obra, string venda, Dictionary<string, object> parametros)
         {
-            return "(" + string.Join(" OR ", vendas.Split(',').Select((v, i) =>
+            return "(" + string.Join(" OR ", vendas.Split(',').Select((chave, i) =>
             {
-                string[] partes = v.Split('-', '/');
+                string[] partes = chave.Split('-', '/');
                 parametros["@e" + i] = int.Parse(partes[0]);
                 parametros["@o" + i] = partes[1];
                 parametros["@v" + i] = int.Parse(partes[2]);
