@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts UAUApi as the README says: the SQL Server stand-in on 127.0.0.1:1433 with the product's schema
-# (078_TalledexUAURepositorio/src/Schema.sql, kept in out/uau.db), the stand-ins of the outside servers the API's
+# (src/Talledex.UAU.Repositorio/Schema.sql, kept in out/uau.db), the stand-ins of the outside servers the API's
 # settings name (README, "Servers that can't be had here"), then the web host serving out/UAUApi (made by build.sh)
 # on 127.0.0.1:9000, with an X display started for it when there is none. Ctrl-C stops them all.
 set -euo pipefail
@@ -22,7 +22,7 @@ iniciar() {
 . ./display.sh
 [ -z "$xvfb_pid" ] || servidores+=($xvfb_pid)
 iniciar sqlserver 1433 mono stubs/SqlServerStandIn/bin/Release/SqlServerStandIn.exe --port 1433 \
-  --schema 078_TalledexUAURepositorio/src/Schema.sql --database out/uau.db
+  --schema src/Talledex.UAU.Repositorio/Schema.sql --database out/uau.db
 iniciar supportsite 9001 mono stubs/SupportSite/bin/Release/SupportSite.exe --port 9001
 iniciar pixbancos 9110 mono stubs/PixBancos/bin/Release/PixBancos.exe --port 9110
 iniciar assinaturas 9310 mono stubs/SignatureStandIn/bin/Release/SignatureStandIn.exe --port 9310

@@ -28,7 +28,7 @@ Public NotInheritable Class BancoFixture
         sonda.Stop()
 
         Dim exe As String = Path.Combine(raiz, "stubs", "SqlServerStandIn", "bin", "Release", "SqlServerStandIn.exe")
-        Dim schema As String = Path.Combine(raiz, "078_TalledexUAURepositorio", "src", "Schema.sql")
+        Dim schema As String = Path.Combine(raiz, "src", "Talledex.UAU.Repositorio", "Schema.sql")
         _servidor = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" --port {porta} --schema ""{schema}"" --database ""{Path.Combine(_pasta, "uau.db")}""") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         Dim linha As String = _servidor.StandardOutput.ReadLine()

@@ -46,7 +46,7 @@ Public Class ApiFixture
         Directory.CreateDirectory(Site)
 
         portaBanco = PortaLivre()
-        Dim schema = Path.Combine(raiz, "078_TalledexUAURepositorio", "src", "Schema.sql")
+        Dim schema = Path.Combine(raiz, "src", "Talledex.UAU.Repositorio", "Schema.sql")
         banco = Iniciar(Path.Combine(raiz, "stubs", "SqlServerStandIn", "bin", "Release", "SqlServerStandIn.exe"),
             $"--port {portaBanco} --schema ""{schema}"" --database ""{Path.Combine(pasta, "uau.db")}""")
         Aguardar(portaBanco, "the SQL Server stand-in")
