@@ -7,6 +7,7 @@ Imports System.Runtime.InteropServices
 Imports Talledex.UAU.Comp
 Imports Talledex.UAU.DAL
 Imports UAU.Dal.Interfaces
+Imports System.Collections.Specialized
 
 Partial Public Class ExportacaoOrcamento
     Implements IDisposable
@@ -138,7 +139,11 @@ Partial Public Class ExportacaoOrcamento
     Public Function ConsultarDadosOrcamento(ByVal empresa As Short, ByVal obra As String, ByVal orcamento As Integer, ByVal chavePlanilha As String) As Repositorio.Planilha
         Dim Planilha As New Repositorio.Planilha
         Dim sql As String
+        Dim chaves As New ListDictionary
         Try
+            For Each chave In chavePlanilha.Split(","c)
+                chaves.Add("@Chave" & chaves.Count, chave.Trim().Trim("'"c).Replace("''", "'"))
+            Next
 
             sql = $"SELECT
 	                                        Num_pla
@@ -197,9 +202,9 @@ Partial Public Class ExportacaoOrcamento
                                         WHERE Empresa_pla = {empresa}
                                         AND Obra_pla = '{Replace(obra, "'", "''")}'
                                         AND NumOrca_pla = {orcamento}
-                                        AND Item_pla IN ({chavePlanilha})
+                                        AND Item_pla IN ({String.Join(", ", chaves.Keys.Cast(Of String)())})
                                         ORDER BY Item_Pla"
-            Planilha.loadDefaultView(sql)
+            Planilha.LoadFromSql(sql, chaves)
 
             Return Planilha
 
