@@ -21,6 +21,7 @@ Partial Public Class GerGestaoOrcamento
         Dim strSQL As String : Dim i As Integer, strSQLPrincipal = "", strWhereFWIA = "", blnCondUnionAll As Boolean : Dim strSumCasePlm(2), strSUMCASEPCP(2), strSumCaseValor(2) As String : strSumCasePlm(0) = "" : strSumCasePlm(1) = "" : strSumCasePlm(2) = ""
         strSUMCASEPCP(0) = "" : strSUMCASEPCP(1) = "" : strSUMCASEPCP(2) = "" : strSumCaseValor(0) = "" : strSumCaseValor(1) = "" : strSumCaseValor(2) = "" : Dim strConcSUMCASE As String = ""
         strObra = Replace(strObra, "'", "''")
+        If Not blnItem And blnServ And strItemServ <> "" Then strItemServ = String.Join(", ", strItemServ.Split(","c).Select(Function(serv) "'" & serv.Trim().Trim("'"c).Replace("''", "'").Replace("'", "''") & "'"))
         strWhereFWIA = " AND Serv_pla <> '-1' " : Dim strMesesFiltrados() As String = Split(strMesesSelecionados, ",")
         For i = 0 To UBound(strMesesFiltrados)
             If VetPar(0) Then

@@ -346,4 +346,18 @@ Public Class ObrasTests
         End Using
         Assert.Equal("40000 1", _banco.Consultar("SELECT CAST(CodOrc_abc AS VARCHAR) + ' ' + CAST(NumGestao_abc AS VARCHAR) FROM CurvaABC WHERE EmpresaOrc_abc = 11572 AND ObraOrc_abc = 'CA157'"))
     End Sub
+
+    ''' <summary>025 GerGestaoOrcamento.ConsultaCronograma filtered by a service whose code has an apostrophe: the query lists that service only.</summary>
+    <Fact>
+    Public Sub CronogramaFiltradoPorServicoComApostrofoListaSoEsseServico()
+        _banco.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Descr_pla, Qdade_pla) VALUES (12041, 'CR120', 1, 'D''AGUA', '01', 'Caixa', 1), (12041, 'CR120', 1, 'S120', '01', 'Piso', 1)")
+        Dim itens As New Talledex.UAU.Comp.XArrayNet
+        itens.ReDim(0, 0)
+        itens(0) = "01"
+        Dim cronograma As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter(New Talledex.UAU.Obras.GerGestaoOrcamento().ConsultaCronograma(12041, "CR120", 1, "03/01/2026", 1, False, True, "'D'AGUA'", {True, False, False, False, False, False, False, False}, itens, itens), _banco.Conexao)
+            adaptador.Fill(cronograma)
+        End Using
+        Assert.Equal({"D'AGUA"}, cronograma.Rows.Cast(Of DataRow)().Select(Function(r) r("Serv_plm").ToString()))
+    End Sub
 End Class
