@@ -22,6 +22,9 @@ Namespace Shopping
 
                 Dim oLancRendimentoLojista As LancRendimentoLojistaInfo
                 Dim oResultadoGravacao As New ResultadoExecucao
+                ' The user and its type are the signed-in user's (a person's portal login is longer than eight characters).
+                request.s_usuario = AutenticadorHandler.UsuarioAutenticado()
+                request.tipo_usuario = If(request.s_usuario.Length <= 8, 0, 1)
                 For Each dr As System.Data.DataRow In request.ds_rendimentos.Tables("LancRendimentoLojista").Rows
                     oLancRendimentoLojista = New LancRendimentoLojistaInfo
 
@@ -179,6 +182,9 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
             Dim oCollLancRendimentoLojista As New LancRendimentoLojista
             Dim oResultadoGravacao As ResultadoExecucao
             Try
+                ' The user and its type are the signed-in user's (a person's portal login is longer than eight characters).
+                request.usuario = AutenticadorHandler.UsuarioAutenticado()
+                request.tipo_usuario = If(request.usuario.Length <= 8, 0, 1)
                 oCollLancRendimentoLojista = oGerShopping.ConsultarLancRendimentoLojista(request.empresa, request.obra, request.venda, request.dia, request.dia)
                 If (Not oCollLancRendimentoLojista.DefaultView.EOF) Then
                     oLancRendimentoLojista = oCollLancRendimentoLojista.GetInfoData()
