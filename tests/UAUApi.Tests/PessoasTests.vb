@@ -846,6 +846,14 @@ Public Class PessoasTests
                      pessoas.Where(Function(p) p("ListaDadosPessoFisica").Any()).Select(Function(p) $"{p("CodigoPessoa")} {CDec(p("ListaDadosPessoFisica")(0)("Renda")).ToString(Globalization.CultureInfo.InvariantCulture)} {p("ListaDadosPessoFisica")(0)("Moeda")}"))
     End Sub
 
+    ''' <summary>A person found by a condition comes back with its portal login but not the login's stored password.</summary>
+    <Fact>
+    Public Sub PessoaPorCondicaoSemASenhaDoPortal()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes, Senha_pes) VALUES (29215, 'Yara Pinto', 1, 'yara29215web', 'S29215')")
+        Dim pessoa = JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCondicao", "{""condicaoConsultarPessoa"":""cod_pes = 29215""}")).Single()
+        Assert.Equal("yara29215web ", $"{pessoa("LoginPessoa")} {pessoa("SenhaLoginPessoa")}")
+    End Sub
+
     ''' <summary>A person read by key comes back with its income, and the LGPD audit logs the read (0) in the API's people context.</summary>
     <Fact>
     Public Sub PessoaLidaPelaChaveComRendaEAuditada()

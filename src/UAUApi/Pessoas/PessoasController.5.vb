@@ -217,7 +217,7 @@ Namespace Pessoas
                         _pessoaCondicao.LoginPessoa = repPessoas.Login_pes
                     End If
                     If Not .IsColumnNull(repPessoas.ColumnNamesCOM.Senha_pes) Then
-                        _pessoaCondicao.SenhaLoginPessoa = repPessoas.Senha_pes
+                        _pessoaCondicao.SenhaLoginPessoa = String.Empty
                     End If
                     If Not .IsColumnNull(repPessoas.ColumnNamesCOM.CNAE_pes) Then
                         _pessoaCondicao.CnaePessoa = repPessoas.CNAE_pes
