@@ -434,6 +434,16 @@ Public Class AnexoTests
         Assert.Contains(falta, nenhum.Content.ReadAsStringAsync().Result)
     End Sub
 
+    ''' <summary>A local file (origem 1) outside the attachment folder is refused for download, not zipped.</summary>
+    <Fact>
+    Public Sub ArquivoForaDaPastaDeAnexosRecusadoNoZip()
+        Dim fora = Path.Combine(Path.GetDirectoryName(api.PastaDeAnexos()), "e27032.txt")
+        File.WriteAllText(fora, "contrato")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/BaixarArquivos", New StringContent("{""Arquivos"":[{""CaminhoCompleto"":""" & fora & """,""Origem"":1}]}", Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+    End Sub
+
     ''' <summary>Listing a folder of the attachments that isn't there is refused, naming where it looked.</summary>
     <Fact>
     Public Sub PastaInexistenteRecusadaNomeandoOndeBuscou()

@@ -306,6 +306,8 @@ Namespace Anexo
             If origem = 2 Then
                 Dim serviceArq As New ArquivosService()
                 foo = serviceArq.BuscarArquivoAnexoAwSs3(nomeArquivo)
+            ElseIf Not Path.GetFullPath(caminho & "\" & nomeArquivo).StartsWith(Path.GetFullPath(caminho & "\"), StringComparison.OrdinalIgnoreCase) Then
+                Return ResponseHandler.BadRequest("O arquivo deve estar na pasta de anexos configurada.", "")
             Else
                 foo = ger.RetornaArquivoEmBytes(caminho & "\" & nomeArquivo)
             End If
@@ -634,6 +636,8 @@ Namespace Anexo
 
             If origem = 2 Then
                 foo = arquivosService.BuscarArquivoAnexoAwSs3(nomeArquivo)
+            ElseIf Not Path.GetFullPath(caminho & "\" & nomeArquivo).StartsWith(Path.GetFullPath(caminho & "\"), StringComparison.OrdinalIgnoreCase) Then
+                Return ResponseHandler.BadRequest("O arquivo deve estar na pasta de anexos configurada.", "")
             Else
                 foo = ger.RetornaArquivoEmBytes(caminho & "\" & nomeArquivo)
             End If
@@ -887,6 +891,11 @@ Namespace Anexo
                                                                                                             .Origem = x.Origem
                                                                                                         }
                                                                                                      End Function))
+
+                Dim pastaAnexos As String = Path.GetFullPath(New GerConfiguracoesUAU().ConsultarConfigGerais("ConfGeral", "wcaminhofoto", "-1")).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+                If formattedArquivos.Any(Function(a) a.Origem = 1 AndAlso Not Path.GetFullPath(a.CaminhoCompleto).StartsWith(pastaAnexos, StringComparison.OrdinalIgnoreCase)) Then
+                    Return Request.CreateErrorResponse(HttpStatusCode.BadRequest, "Os arquivos de origem 1 devem estar na pasta de anexos configurada.")
+                End If
 
                 Dim arquivosAnexos = formattedArquivos.Select(Function(x) (x.CaminhoCompleto, x.Origem)).ToList()
 
