@@ -254,8 +254,13 @@ Namespace Venda
 
 			Dim gerVenda As New Talledex.UAU.Comp.GerVenda
 			Dim dts As DataSet
+			Dim login As String = CType(AutenticadorHandler.UsuarioAutenticado(), String)
 
 			Try
+
+				If login.Length > 8 AndAlso New Talledex.UAU.Comp.GerPessoas().ConsultarPessoasPorLoginPortal(login).Cod_pes <> request.codigo_usuario Then
+					Return ResponseHandler.NaoAutorizado("O usuário logado só pode consultar os seus próprios empreendimentos.")
+				End If
 
 				dts = MetodosGerais.RetornaDataSet(gerVenda.ConsultaEmpreendimentosClienteParaBoleto(request.codigo_usuario))
 
