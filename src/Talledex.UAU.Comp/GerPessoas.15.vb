@@ -122,7 +122,7 @@ Partial Public Class GerPessoas
                 Return "Data de nascimento incorreta."
             ElseIf IsDBNull(rst.Fields("Email_pes").Value) OrElse String.IsNullOrEmpty(rst.Fields("Email_pes").Value) Then
                 Return "O e-mail dessa pessoa ainda não foi definido."
-            ElseIf Not rst.Fields("Email_pes").Value.ToString.ToLower().Contains(email.ToLower) Then
+            ElseIf Not (";" & rst.Fields("Email_pes").Value.ToString.ToLower() & ";").Contains(";" & email.ToLower & ";") Then
                 Return "O e-mail informado não é o mesmo e-mail vinculado à pessoa."
             ElseIf Not IsDBNull(rst.Fields("Login_pes").Value) AndAlso Not String.IsNullOrEmpty(rst.Fields("Login_pes").Value) Then
                 Return "Essa pessoa já possui um login."

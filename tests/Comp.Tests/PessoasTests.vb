@@ -41,6 +41,17 @@ Public Class PessoasTests
         Assert.Equal("Essa pessoa não possui um login.", New Talledex.UAU.Comp.GerPessoas().ValidaRecuperarCredenciaisUAUWeb("", "semlogin55220@h3.example"))
     End Sub
 
+    ''' <summary>
+    ''' Creating web credentials (Pessoas/CriarCredenciaisUAUWeb) with the person's CPF and birth date is refused when the
+    ''' e-mail given is only part of the person's e-mail.
+    ''' </summary>
+    <Fact>
+    Public Sub CriacaoDeCredenciaisComParteDoEmailRecusada()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, DtNasc_pes, Email_pes) VALUES (55230, 'Maria', 0, '55230552301', '1980-05-02', 'maria.souza55230@h3.example')")
+        Assert.Equal("O e-mail informado não é o mesmo e-mail vinculado à pessoa.",
+                     New Talledex.UAU.Comp.GerPessoas().ValidaCriacaoCredenciaisUAUWeb("55230552301", #5/2/1980#, "maria55230", "souza55230@h3.example"))
+    End Sub
+
     ' A prospect with no CPF/CNPJ is refused for migration to a person (-1) and the migration closes the transaction it
     ' opened: the prospect deleted next on the same thread is gone for another connection.
     <Fact>
