@@ -52,6 +52,23 @@ Public Class PessoasTests
                      New Talledex.UAU.Comp.GerPessoas().ValidaCriacaoCredenciaisUAUWeb("55230552301", #5/2/1980#, "maria55230", "souza55230@h3.example"))
     End Sub
 
+    ''' <summary>
+    ''' A person file imported (004 ImportarPessoasParaUau, as the sales import calls it) by a user without the import's
+    ''' rights is refused for that user, and no person is written.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoDeArquivoRecusadaAoUsuarioSemPermissao()
+        Dim arquivo = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(arquivo, "<PessoaXSD><Pessoa><Descricao>Importada 55240</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>55240552404</Cpf></CpfCnpj>" &
+            "<HabilitaRiscoSacado>0</HabilitaRiscoSacado><Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>")
+        Try
+            Assert.Contains("necessário que o usuário SEMIMP55240", New Talledex.UAU.Comp.ImportaDados.GerPessoasImpDados().ImportarPessoasParaUau("SEMIMP55240", arquivo))
+            Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM Pessoas WHERE Cpf_pes = '55240552404'")))
+        Finally
+            IO.File.Delete(arquivo)
+        End Try
+    End Sub
+
     ' A prospect with no CPF/CNPJ is refused for migration to a person (-1) and the migration closes the transaction it
     ' opened: the prospect deleted next on the same thread is gone for another connection.
     <Fact>

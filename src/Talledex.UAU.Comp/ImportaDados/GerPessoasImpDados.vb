@@ -3030,15 +3030,15 @@ Public Class GerPessoasImpDados
     ''' baseado no módulo de “Capitação de pessoas”.  
     ''' </summary>
     ''' <param name="xml">String com o XML para gerar a pessoa e inserir no UAU.</param> 
+    ''' <param name="usuarioLogado">Login do usuário do uau.</param> 
     ''' <returns>String</returns>
-    Private Function ImportarDadosPessoasParaUauWS(ByVal xml As String) As String
+    Private Function ImportarDadosPessoasParaUauWS(ByVal xml As String, ByVal usuarioLogado As String) As String
         ' Converts each person of the XML and runs the regular list import on all of them.
         Dim PessoaSerial As PessoaXSD = New PessoaXSD()
         'Instancia a classe GerPessoasImpDados
         Dim PessoasImpDados As PessoasImpDados = New PessoasImpDados()
         Dim PessoaImp As Pessoa
 
-        Dim usuarioLogado As String = String.Empty
         Dim msgErro As String = String.Empty
 
         Try
@@ -3058,10 +3058,6 @@ Public Class GerPessoasImpDados
                 PessoaImp = ConvertePessoasXSDemPessoa(pessoavalue)
                 PessoasImpDados.AdicionarPessoas(PessoaImp)
             Next
-
-            ' Imports from XML always run as "ROOT". Permission checks and audit comments use that
-            ' login, not the caller's.
-            usuarioLogado = "ROOT"
 
             'Realiza a importação dos dados
             msgErro = ImportarDadosPessoasParaUau(usuarioLogado, PessoasImpDados)
@@ -3538,7 +3534,7 @@ Public Class GerPessoasImpDados
             End If
 
             ' The XML is passed on as text and parsed again by the deserializer.
-            Return ImportarDadosPessoasParaUauWS(xmlDoc.OuterXml)
+            Return ImportarDadosPessoasParaUauWS(xmlDoc.OuterXml, UsuarioLogado)
 
         Catch ex As Exception
             Throw
