@@ -332,13 +332,13 @@ Public Class GerDiarioObra
             Throw ex
         End Try
     End Function
-    Public Function AtualizarDiarioObra(Info As DiarioObraInfo) As ResultadoExecucao
+    Public Function AtualizarDiarioObra(Info As DiarioObraInfo, Usuario As String) As ResultadoExecucao
         Try
             Dim oRes As New ResultadoExecucao
             Dim ValidadePermissao As New ValidadePermissao
             Dim GerPermissoes As New GerPermissoes
 
-            ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(Info.UsrCad_dob,
+            ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(Usuario,
                                                                      "OBDIARIOOBRA",
                                                                      EnumPermissaoUAU.Alteracao)
             If Not ValidadePermissao.TemPermissao Then
@@ -357,7 +357,7 @@ Public Class GerDiarioObra
             Throw ex
         End Try
     End Function
-    Public Function ExcluirDiarioObra(Numero As Integer) As ResultadoExecucao
+    Public Function ExcluirDiarioObra(Numero As Integer, Usuario As String) As ResultadoExecucao
         Try
             Dim oRes As New ResultadoExecucao
             Dim ValidadePermissao As New ValidadePermissao
@@ -367,7 +367,7 @@ Public Class GerDiarioObra
             Info = ConsultarDiarioObraPelaChave(Numero)
 
             If Not IsNothing(Info.UsrCad_dob) Then
-                ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(Info.UsrCad_dob,
+                ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(Usuario,
                                                                          "OBDIARIOOBRA",
                                                                          EnumPermissaoUAU.Exclusao)
                 If Not ValidadePermissao.TemPermissao Then

@@ -21,23 +21,28 @@ Public Class DiarioObraTests
 
     ''' <summary>
     ''' A work's diary is saved open by a user with the diary's rights, then closed (1), and deleting it takes its
-    ''' occurrences with it (the rights asked for are those of the user who saved it).
+    ''' occurrences with it (closing and deleting ask for the rights of the signed-in user, given here for the test only).
     ''' </summary>
     <Fact>
     Public Sub DiarioGravadoFechadoEExcluidoComSuasOcorrencias()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U11070', 'Mestre de obras')")
         api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U11070', 'OBDIARIOOBRA', 126)")
-        api.Postar("DiarioObra/GravarDiarioObra", "{""empresa"":11070,""obra"":""D1107"",""data_diario"":""2024-03-01"",""status_diario"":0,""usuario_cad"":""U11070""}")
-        Dim numero = CInt(api.Executar("SELECT Num_dob FROM DiarioObra WHERE Empresa_dob = 11070 AND Obra_dob = 'D1107'"))
+        api.Permitir("OBDIARIOOBRA")
+        Try
+            api.Postar("DiarioObra/GravarDiarioObra", "{""empresa"":11070,""obra"":""D1107"",""data_diario"":""2024-03-01"",""status_diario"":0,""usuario_cad"":""U11070""}")
+            Dim numero = CInt(api.Executar("SELECT Num_dob FROM DiarioObra WHERE Empresa_dob = 11070 AND Obra_dob = 'D1107'"))
 
-        api.Postar("DiarioObra/AtualizarDiarioObra", "{""numero"":" & numero & ",""status_diario"":1}")
-        Assert.True(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
+            api.Postar("DiarioObra/AtualizarDiarioObra", "{""numero"":" & numero & ",""status_diario"":1}")
+            Assert.True(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
 
-        api.Executar("INSERT INTO OcorrenciasObra (Descricao_ocob) VALUES ('Chuva 11070')")
-        api.Executar($"INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) SELECT Num_ocob, {numero}, 'Chuva' FROM OcorrenciasObra WHERE Descricao_ocob = 'Chuva 11070'")
-        api.Postar("DiarioObra/ExcluirDiarioObra", "{""numero"":" & numero & "}")
-        Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM DiarioObra WHERE Num_dob = {numero}")))
-        Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = {numero}")))
+            api.Executar("INSERT INTO OcorrenciasObra (Descricao_ocob) VALUES ('Chuva 11070')")
+            api.Executar($"INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) SELECT Num_ocob, {numero}, 'Chuva' FROM OcorrenciasObra WHERE Descricao_ocob = 'Chuva 11070'")
+            api.Postar("DiarioObra/ExcluirDiarioObra", "{""numero"":" & numero & "}")
+            Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM DiarioObra WHERE Num_dob = {numero}")))
+            Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = {numero}")))
+        Finally
+            api.Executar($"DELETE FROM UsrProg WHERE User_up = '{ApiFixture.Usuario}' AND Prog_up = 'OBDIARIOOBRA'")
+        End Try
     End Sub
 
     ''' <summary>An occurrence is registered with its description, altered and deleted.</summary>
@@ -112,8 +117,8 @@ Public Class DiarioObraTests
     End Sub
 
     ''' <summary>
-    ''' The rights asked for are the diary's user's in OBDIARIOOBRA: one who may only consult and include saves a diary,
-    ''' but has its closing and its deletion refused, and the diary stays open with its occurrences.
+    ''' A user who may only consult and include in OBDIARIOOBRA saves a diary, but closing and deleting it are refused
+    ''' (the signed-in user has no rights there), and the diary stays open with its occurrences.
     ''' </summary>
     <Fact>
     Public Sub DiarioNaoEFechadoNemExcluidoSemOsDireitosDoUsuario()
@@ -137,5 +142,20 @@ Public Class DiarioObraTests
             api.Executar($"DELETE FROM OcorrenciaDiarioObra WHERE NumDiario_odo = {numero}")
             api.Executar($"DELETE FROM DiarioObra WHERE Num_dob = {numero}")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A diary saved by a user who may delete it is not deleted at the request of the signed-in user, who has no rights in
+    ''' OBDIARIOOBRA: the deletion is refused and the diary stays.
+    ''' </summary>
+    <Fact>
+    Public Sub DiarioNaoEExcluidoSemOsDireitosDeQuemPede()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U31630', 'Engenheiro')")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U31630', 'OBDIARIOOBRA', 126)")
+        api.Executar("INSERT INTO DiarioObra (Num_dob, Empresa_dob, Obra_dob, Data_dob, Status_dob, UsrCad_dob) VALUES (31630, 31630, 'D3163', '2024-03-01', 0, 'U31630')")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/DiarioObra/ExcluirDiarioObra", New StringContent("{""numero"":31630}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM DiarioObra WHERE Num_dob = 31630")))
     End Sub
 End Class

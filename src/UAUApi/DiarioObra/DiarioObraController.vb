@@ -48,7 +48,7 @@ Namespace DiarioObra
                 diarioRetorno.Status_dob = request.status_diario
 
 
-                vResultado = diarioObra.AtualizarDiarioObra(diarioRetorno)
+                vResultado = diarioObra.AtualizarDiarioObra(diarioRetorno, AutenticadorHandler.UsuarioAutenticado())
 
                 _result = ResponseHandler.OkResultadoExecusao(vResultado, "")
             Catch ex As Exception
@@ -66,7 +66,7 @@ Namespace DiarioObra
                 Dim diarioObra As New Talledex.UAU.Comp.GerDiarioObra
                 Dim VResultado As New Talledex.UAU.Comp.ResultadoExecucao
 
-                VResultado = diarioObra.ExcluirDiarioObra(request.numero)
+                VResultado = diarioObra.ExcluirDiarioObra(request.numero, AutenticadorHandler.UsuarioAutenticado())
 
                 _result = ResponseHandler.OkResultadoExecusao(VResultado, "")
             Catch ex As Exception
