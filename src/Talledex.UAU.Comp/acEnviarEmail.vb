@@ -458,7 +458,7 @@ Public Class acEnviarEmail
 
                                 Dim destinatarioprincipal = _InfoEmail.DestEmailCampo_Imail
                                 DtDetail = New DataView(dados.DsDadosRetornados.Tables(0),
-                                    destinatarioprincipal & " LIKE '%" & DestinatarioItem.Replace("'", "''") & "%'", "", DataViewRowState.CurrentRows)
+                                    "';' + " & destinatarioprincipal & " + ';' LIKE '%;" & DestinatarioItem.Replace("'", "''") & ";%'", "", DataViewRowState.CurrentRows)
                                 ' When no row matches, subject and body come without row
                                 ' parameters, and the table is built from an empty view.
                                 If DtDetail.Count > 0 Then
@@ -517,10 +517,9 @@ Public Class acEnviarEmail
                             MensagemEmail = dados.SubstituiParametrosMensagem(DV.Row)
                             AssuntoEmail = dados.SubstituiParametrosAssunto(DV.Row)
 
-                            ' Contains is a substring test. A row address already present in the
-                            ' fixed list is not sent here because that list gets its own message
-                            ' after the loop.
-                            If Not _InfoEmail.DestEmail_Imail.Contains(CStr(DV.Item(_InfoEmail.DestEmailCampo_Imail))) Then
+                            ' A row address already present, whole, in the fixed list is not sent
+                            ' here because that list gets its own message after the loop.
+                            If Not (";" & _InfoEmail.DestEmail_Imail & ";").Contains(";" & CStr(DV.Item(_InfoEmail.DestEmailCampo_Imail)) & ";") Then
                                 DestinatarioUnico = CStr(DV.Item(_InfoEmail.DestEmailCampo_Imail))
                             End If
 
