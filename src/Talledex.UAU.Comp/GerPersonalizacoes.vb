@@ -63,6 +63,9 @@ Partial Public Class GerPersonalizacoes
                     DataTabelaPreco = Date.Today
                 End If
 
+                ' Each extra column (a list ending in ",") goes into SELECT and GROUP BY as a quoted name.
+                If CamposPerson IsNot Nothing Then CamposPerson = String.Join(",", CamposPerson.Split(","c).Select(Function(campo) If(campo.Trim() = "", "", "[" & campo.Trim().Replace("]", "]]") & "]")))
+
                 Consulta.Append("SELECT " & CamposUnidadePer & CamposPerson & " Item_ppl," &
                                 "Max(PorcentComissao_ppl) as PorcentComissao_ppl, " &
                                 "  Max(Contrato_ppl) as Contrato_ppl, Max(Controle_ppl) as Controle_ppl, " &
