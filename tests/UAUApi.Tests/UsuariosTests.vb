@@ -520,4 +520,21 @@ Public Class UsuariosTests
         Assert.Equal(JTokenType.Null, usuario("Usuario").Type)
         Assert.True(usuario.Value(Of Boolean)("permissaoEdit"))
     End Sub
+
+    ''' <summary>
+    ''' A user read by its login, by its directory login or as for the root's e-mail, routes open before sign-in, is answered
+    ''' with its e-mail but without its passwords (the system's and the site's).
+    ''' </summary>
+    <Fact>
+    Public Sub UsuarioLidoAntesDoLoginVemSemAsSenhas()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr, UsuarioAD_usr, SenhaSiteuau_usr) VALUES ('U12200', 'Ana 12200', 0, 'ana12200@exemplo.com.br', 'ana.ad12200', 'SITE12200')")
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U12200"",""senha"":""Casa2024""}")
+
+        For Each resposta In {api.Postar("Usuarios/ConsultarEmailRoot", "{""login"":""U12200""}"), api.Postar("Usuarios/ConsultaUsuarioPeloLogin", "{""login"":""U12200""}"),
+                              api.Postar("Usuarios/ConsultarUsuarioPorLoginAD", "{""loginusuarioa_d"":""ana.ad12200""}")}
+            Dim usuarios = CType(JArray.Parse(resposta)(0), JObject).Properties().First().Value.Skip(1)
+            Assert.Equal({"U12200 ana12200@exemplo.com.br"}, usuarios.Select(Function(u) $"{u("Login_usr")} {u("Email_usr")}"))
+            Assert.DoesNotContain("senha", resposta.ToLower())
+        Next
+    End Sub
 End Class

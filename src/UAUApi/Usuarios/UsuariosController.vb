@@ -95,7 +95,7 @@ Namespace Usuarios
             Dim gerenUsuarios As New GerUsuarios
             Dim usuario As New Talledex.UAU.Repositorio.Usuarios
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(gerenUsuarios.ConsultarUsuarioPorChave(request.login).DefaultView))
+                Return Utilitarios.RetornaDataSetJson(SemSenhas(MetodosGerais.RetornaDataSet(gerenUsuarios.ConsultarUsuarioPorChave(request.login).DefaultView)))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
 
@@ -377,7 +377,7 @@ Namespace Usuarios
             Try
                 Dim gerenUsuarios As New GerUsuarios
                 Dim _recordset As New Recordset()
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(gerenUsuarios.ConsultarUsuarioPorChave(request.login).DefaultView))
+                Return Utilitarios.RetornaDataSetJson(SemSenhas(MetodosGerais.RetornaDataSet(gerenUsuarios.ConsultarUsuarioPorChave(request.login).DefaultView)))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -388,7 +388,7 @@ Namespace Usuarios
             Try
                 Dim gerenUsuarios As New GerUsuarios
                 Dim _recordset As New Recordset()
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(gerenUsuarios.ConsultarUsuarioPorLoginAD(request.loginusuarioa_d).DefaultView))
+                Return Utilitarios.RetornaDataSetJson(SemSenhas(MetodosGerais.RetornaDataSet(gerenUsuarios.ConsultarUsuarioPorLoginAD(request.loginusuarioa_d).DefaultView)))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -617,6 +617,15 @@ Namespace Usuarios
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
+        End Function
+
+        ''' <summary>
+        ''' Tira as senhas do usuário (do sistema e do site) do que as rotas abertas antes do login devolvem
+        ''' </summary>
+        Private Function SemSenhas(dataSet As DataSet) As DataSet
+            dataSet.Tables(0).Columns.Remove("Senha_usr")
+            dataSet.Tables(0).Columns.Remove("SenhaSiteuau_usr")
+            Return dataSet
         End Function
 
         Public Class RetornoMetodo
