@@ -70,7 +70,7 @@ Public Class SqlInjectionValidationFilter
                     Dim contentTask = actionContext.Request.Content.ReadAsStringAsync()
                     contentTask.Wait()
                     requestContent = contentTask.Result
-                    If requestContent.Contains("xml") Then
+                    If Regex.IsMatch(requestContent, """[^""]*xml[^""]*""\s*:") OrElse actionContext.Request.Content.Headers.ContentType?.MediaType?.Contains("xml") Then
                         Return
                     End If
                 Catch ex As Exception
