@@ -62,4 +62,20 @@ Public Class AcompanhamentoContratoVendaTests
 
         Assert.Equal(7, CInt(api.Executar("SELECT QtdeAcomp_apc FROM AcompProdContrato WHERE Empresa_apc = 196 AND NumProd_apc = 19602 AND NumAcomp_apc = 1")))
     End Sub
+
+    ''' <summary>A new follow-up (no number) sent by a user who may only view follow-ups (OBACOMPVENDA 2) is refused and writes no row.</summary>
+    <Fact>
+    Public Sub NovoAcompanhamentoRecusadoSemPermissaoDeInclusao()
+        ContratoComDoisProdutos(197, "A19701")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 2 WHERE User_up = 'TESTES' AND Prog_up = 'OBACOMPVENDA'")
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/AcompanhamentoContratoVenda/GravarAcompanhamento", New StringContent("{""Empresa"":197,""Obra"":""A19701"",""NumContrato"":1,""Status"":0,""PeriodoInicio"":""2026-04-06"",""PeriodoFim"":""2026-04-30""," &
+                """ObservacaoParaEntrega"":""Portao 1"",""CaminhaoPlaca"":""ABC1970"",""UFPlaca"":""GO"",""ListaDeProdutos"":[{""NumeroProduto"":19701,""QtdAMedir"":4}]}", Text.Encoding.UTF8, "application/json")).Result
+
+            Assert.Equal(Net.HttpStatusCode.Unauthorized, resposta.StatusCode)
+            Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AcompContratoVenda WHERE Empresa_acv = 197")))
+        Finally
+            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = 'TESTES' AND Prog_up = 'OBACOMPVENDA'")
+        End Try
+    End Sub
 End Class

@@ -155,7 +155,7 @@ Namespace AcompanhamentoContratoVenda
                 Dim jaGravouProduto As Boolean
                 If request.NumAcompanhamento Is Nothing Then
                     'permissão para inserir acompanhamento de contrato venda
-                    ValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBACOMPVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
+                    ValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBACOMPVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao)
                     If Not ValPermissao.TemPermissao Then
                         tmgr.RollbackTransaction()
                         Return ResponseHandler.NaoAutorizado(ValPermissao.MensValidacao, "")
