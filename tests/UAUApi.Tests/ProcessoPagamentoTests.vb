@@ -284,36 +284,58 @@ Public Class ProcessoPagamentoTests
     End Sub
 
     ''' <summary>
-    ''' The installments a user is to approve in one work of a company: open to issue (status 1), not approved yet, in a work
-    ''' the user may reach, each with its value to pay and supplier; an installment not yet open, one the user approved
-    ''' already and those of the company's other works are left out.
+    ''' The installments the signed-in user is to approve in one work of a company: open to issue (status 1), not approved
+    ''' yet, in a work the user may reach, each with its value to pay and supplier; an installment not yet open, one the user
+    ''' approved already and those of the company's other works are left out.
     ''' </summary>
     <Fact>
     Public Sub ParcelasAAprovarDaObra()
-        ParcelasAAprovar("U27510", 27510)
+        ParcelasAAprovar(ApiFixture.Usuario, 27510)
 
-        Dim parcelas = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarProcessoEmissaoPagamentoResumidoPorEmpresaObra", "{""login_usuario"":""U27510"",""limit"":10,""where_clausule"":"" 1 = 1""," &
+        Dim parcelas = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarProcessoEmissaoPagamentoResumidoPorEmpresaObra", $"{{""login_usuario"":""{ApiFixture.Usuario}"",""limit"":10,""where_clausule"":"" 1 = 1""," &
             """empresa"":27510,""obra"":""27510""}"))(0).First, JProperty).Value.Skip(1)
         Assert.Equal("1 1 100 Fornecedor 27510", String.Join("|", parcelas.Select(Function(l) $"{l("Num_Proc")} {l("NumParc_Proc")} {CDbl(l("ValPagar"))} {l("NomeFornecedor")}")))
     End Sub
 
-    ''' <summary>The count and total of the installments a user is to approve, over every work the user may reach.</summary>
+    ''' <summary>
+    ''' The count and total of the installments the signed-in user is to approve, over every work the user may reach: a
+    ''' company's installments to approve add their count and total to those of the user's other works.
+    ''' </summary>
     <Fact>
     Public Sub ContagemDasParcelasAAprovar()
-        ParcelasAAprovar("U27520", 27520)
+        Dim valor = Function(t As JToken) If(t.Type = JTokenType.Float OrElse t.Type = JTokenType.Integer, CDbl(t), 0)
+        Dim contar = Function() CType(JArray.Parse(api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoResumido", $"{{""login_usuario"":""{ApiFixture.Usuario}""}}"))(0).First, JProperty).Value(1)
+        Dim antes = contar()
+        ParcelasAAprovar(ApiFixture.Usuario, 27520)
 
-        Dim total = CType(JArray.Parse(api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoResumido", "{""login_usuario"":""U27520""}"))(0).First, JProperty).Value(1)
-        Assert.Equal("2 400", $"{total("Quantidade")} {CDbl(total("ValTotProc"))}")
+        Dim total = contar()
+        Assert.Equal("2 400", $"{CInt(total("Quantidade")) - CInt(antes("Quantidade"))} {Math.Round(valor(total("ValTotProc")) - valor(antes("ValTotProc")), 2)}")
     End Sub
 
-    ''' <summary>The count and total of the installments a user is to approve, by work, each work with its company and description.</summary>
+    ''' <summary>The count and total of the installments the signed-in user is to approve, by work, each work with its company and description.</summary>
     <Fact>
     Public Sub ContagemDasParcelasAAprovarPorObra()
-        ParcelasAAprovar("U27530", 27530)
+        ParcelasAAprovar(ApiFixture.Usuario, 27530)
 
-        Dim obras = CType(JArray.Parse(api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoPorObra", "{""login_usuario"":""U27530""}"))(0).First, JProperty).Value.Skip(1)
+        Dim obras = CType(JArray.Parse(api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoPorObra", $"{{""login_usuario"":""{ApiFixture.Usuario}""}}"))(0).First, JProperty).Value.Skip(1)
         Assert.Equal("27530 Empresa 27530 27530 Obra 27530 1 100|27530 Empresa 27530 27531 Obra 27531 1 300",
-                     String.Join("|", obras.Select(Function(l) $"{l("codEmpresa")} {l("descricaoEmpresa")} {l("codObra")} {l("descricaoObra")} {l("quantidade")} {CDbl(l("valor"))}").OrderBy(Function(t) t)))
+                     String.Join("|", obras.Where(Function(l) CInt(l("codEmpresa")) = 27530).Select(Function(l) $"{l("codEmpresa")} {l("descricaoEmpresa")} {l("codObra")} {l("descricaoObra")} {l("quantidade")} {CDbl(l("valor"))}").OrderBy(Function(t) t)))
+    End Sub
+
+    ''' <summary>
+    ''' The installments to approve, their count and their count by work are those of the signed-in user, not of another login
+    ''' the request names: that user's installments to approve are neither listed nor counted.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasAAprovarDeOutroLoginNaoListadasNemContadas()
+        Dim contar = Function() api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoResumido", "{""login_usuario"":""U27550""}")
+        Dim antes = contar()
+        ParcelasAAprovar("U27550", 27550)
+
+        Assert.Equal(antes, contar())
+        Assert.DoesNotContain("Fornecedor 27550", api.Postar("ProcessoPagamento/ConsultarProcessoEmissaoPagamentoResumidoPorEmpresaObra", "{""login_usuario"":""U27550"",""limit"":10,""where_clausule"":"" 1 = 1""," &
+            """empresa"":27550,""obra"":""27550""}"))
+        Assert.DoesNotContain("Empresa 27550", api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoPorObra", "{""login_usuario"":""U27550""}"))
     End Sub
 
     ''' <summary>

@@ -182,7 +182,7 @@ Namespace ProcessoPagamento
                 GerProcessoPagamento = New GerProcessoPagamento
                 ds = New DataSet
 
-                rs = GerProcessoPagamento.ConsultarProcEmissaoResumido(request.login_usuario, request.limit, request.where_clausule, request.empresa, request.obra)
+                rs = GerProcessoPagamento.ConsultarProcEmissaoResumido(AutenticadorHandler.UsuarioAutenticado(), request.limit, request.where_clausule, request.empresa, request.obra)
                 ds = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(rs)
 
                 Return RetornaDataSetJson(ds)
@@ -201,7 +201,7 @@ Namespace ProcessoPagamento
                 GerProcessoPagamento = New GerProcessoPagamento
                 ds = New DataSet
 
-                rs = GerProcessoPagamento.ContaProcEmissaoResumido(request.login_usuario)
+                rs = GerProcessoPagamento.ContaProcEmissaoResumido(AutenticadorHandler.UsuarioAutenticado())
                 ds = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(rs)
 
                 Return RetornaDataSetJson(ds)
@@ -220,7 +220,7 @@ Namespace ProcessoPagamento
                 GerProcessoPagamento = New GerProcessoPagamento
                 ds = New DataSet
 
-                rs = GerProcessoPagamento.ContarProcessoEmissaoResumidoAgrupadoPorObra(request.login_usuario)
+                rs = GerProcessoPagamento.ContarProcessoEmissaoResumidoAgrupadoPorObra(AutenticadorHandler.UsuarioAutenticado())
                 ds = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(rs)
 
                 Return RetornaDataSetJson(ds)
