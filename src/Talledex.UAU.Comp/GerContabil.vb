@@ -1008,7 +1008,7 @@ ORDER BY Empresas.Codigo_emp"
                         & " CASE WHEN TipoGrupo_bal IN (-1, 0) THEN NULL ELSE Obra END AS Obra" _
                         & " FROM "
                     End If
-                    SQLManual &= IIf(gerarSped, " Fn_PlanoDeContasAnual_SPED", " Fn_PlanoDeContasAnual") & "(" & numeroMascara & ",'" & empresas & "' ," & anoFiscal & ", " & strMes & ", '" & EmpresaObra & "')"
+                    SQLManual &= IIf(gerarSped, " Fn_PlanoDeContasAnual_SPED", " Fn_PlanoDeContasAnual") & "(" & numeroMascara & ",@Empresas ," & anoFiscal & ", " & strMes & ", @EmpresaObra)"
                     SQLManual &= " RIGHT JOIN ("
                     SQLManual &= "     SELECT * FROM ("
                     SQLManual &= "         SELECT NumMsc_bal, Ano_bal, Tipo_bal, GrupoAtivoPassivo_bal AS Grupo_bal,"
@@ -1058,7 +1058,7 @@ ORDER BY Empresas.Codigo_emp"
                         & " FROM "
                     End If
 
-                    SQLPersonalizado = SQLPersonalizado & IIf(gerarSped, " fn_PlanoDeContasSocietarioAnual_SPED", " fn_PlanoDeContasSocietarioAnual") & "(" & numeroMascara & ",'" & empresas & "' ," & anoFiscal & ", " & strMes & ", '" & EmpresaObra & "')"
+                    SQLPersonalizado = SQLPersonalizado & IIf(gerarSped, " fn_PlanoDeContasSocietarioAnual_SPED", " fn_PlanoDeContasSocietarioAnual") & "(" & numeroMascara & ",@Empresas ," & anoFiscal & ", " & strMes & ", @EmpresaObra)"
 
                     SQLPersonalizado = SQLPersonalizado & " RIGHT JOIN ("
                     SQLPersonalizado = SQLPersonalizado & "     SELECT * FROM ("
@@ -1112,7 +1112,7 @@ ORDER BY Empresas.Codigo_emp"
                     SQLManual = SQLManual & IIf(gerarSped, IIf(gerarPorCentroCusto, ",Obra", "") & ",Funcao.ResCnt_plc", "")
                     SQLManual = SQLManual & " FROM"
                     SQLManual = SQLManual & IIf(gerarSped, " Fn_PlanoDeContasAnual_SPED", " Fn_PlanoDeContasAnual")
-                    SQLManual = SQLManual & "(" & numeroMascara & ",'" & empresas & "', " & anoFiscal & ", " & strMes & ", '" & EmpresaObra & "') AS Funcao"
+                    SQLManual = SQLManual & "(" & numeroMascara & ",@Empresas, " & anoFiscal & ", " & strMes & ", @EmpresaObra) AS Funcao"
                     SQLManual = SQLManual & " INNER JOIN PlanoContas ON PlanoContas.NumMsc_plc = Funcao.NumMsc_plc " & vbNewLine &
                                         "AND PlanoContas.Ano_plc =  Funcao.Ano_plc " & vbNewLine &
                                         "AND PlanoContas.Conta_plc =  Funcao.Conta_plc " & vbNewLine &
@@ -1151,7 +1151,7 @@ ORDER BY Empresas.Codigo_emp"
                         "0 AS SaldoAnterior, Saldo" & mesSaldoZerado & " AS SaldoSocietarioAnterior, -1 AS TipoGrupo_bal, PlanoContas.Tipo_plc" &
                         IIf(gerarSped, IIf(gerarPorCentroCusto, ",Obra", "") & ",Funcao.ResCnt_plc", "") &
                         " FROM" & IIf(gerarSped, " fn_PlanoDeContasSocietarioAnual_SPED", " fn_PlanoDeContasSocietarioAnual") &
-                        "(" & numeroMascara & ",'" & empresas & "', " & anoFiscal & ", " & strMes & ", '" & EmpresaObra & "') AS Funcao"
+                        "(" & numeroMascara & ",@Empresas, " & anoFiscal & ", " & strMes & ", @EmpresaObra) AS Funcao"
                     SQLPersonalizado = SQLPersonalizado & " INNER JOIN PlanoContas ON PlanoContas.NumMsc_plc = Funcao.NumMsc_plc " & vbNewLine &
                         "AND PlanoContas.Ano_plc =  Funcao.Ano_plc " & vbNewLine &
                         "AND PlanoContas.Conta_plc =  Funcao.Conta_plc " & vbNewLine &
@@ -1211,7 +1211,9 @@ ORDER BY Empresas.Codigo_emp"
                 sql = sql & " ORDER BY Conta"
             End If
 
-            rst = SQLExecutar.LoadSqlRecordset(sql)
+            rst = SQLExecutar.LoadSqlRecordset(sql, New System.Collections.Specialized.ListDictionary From {
+                                                    {UAUADODBUtil.CriaADODBAParameter("@Empresas", SqlDbType.NText), If(empresas, "")},
+                                                    {UAUADODBUtil.CriaADODBAParameter("@EmpresaObra", SqlDbType.NText), If(EmpresaObra, "")}})
 
         Catch ex As Exception
             Throw
