@@ -195,7 +195,7 @@ Partial Public Class GerProcessoPagamento
                                                                                  True)
 
                                             If objResultadoExecucao.Sucesso Then
-                                                strProcessos = strProcessos & "'" & ActR.Fields("Num_proc").Value.ToString & "-" & ActR.Fields("Obra_proc").Value.ToString & "-" & ActR.Fields("Empresa_proc").Value.ToString & "-" & ActR.Fields("NumParc_proc").Value.ToString & "',"
+                                                strProcessos = strProcessos & "'" & ActR.Fields("Num_proc").Value.ToString & "-" & Replace(ActR.Fields("Obra_proc").Value.ToString, "'", "''") & "-" & ActR.Fields("Empresa_proc").Value.ToString & "-" & ActR.Fields("NumParc_proc").Value.ToString & "',"
                                             Else
                                                 strMsg = $"O registro com chave: {strChaveLog}, retornou a seguinte mensagem:" & vbNewLine &
                                                     "-----------------------------------------------------------------------------------------------------------------------" & vbNewLine &
@@ -205,7 +205,7 @@ Partial Public Class GerProcessoPagamento
                                                 Return strMsg
                                             End If
                                         Else
-                                            strProcessos = strProcessos & "'" & ActR.Fields("Num_proc").Value.ToString & "-" & ActR.Fields("Obra_proc").Value.ToString & "-" & ActR.Fields("Empresa_proc").Value.ToString & "-" & ActR.Fields("NumParc_proc").Value.ToString & "',"
+                                            strProcessos = strProcessos & "'" & ActR.Fields("Num_proc").Value.ToString & "-" & Replace(ActR.Fields("Obra_proc").Value.ToString, "'", "''") & "-" & ActR.Fields("Empresa_proc").Value.ToString & "-" & ActR.Fields("NumParc_proc").Value.ToString & "',"
                                         End If
                                     Else
                                         strMsg = $"O registro com chave: {strChaveLog}, retornou a seguinte mensagem:" & vbNewLine &
