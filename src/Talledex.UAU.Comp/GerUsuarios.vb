@@ -346,7 +346,7 @@ Public Class GerUsuarios
     Public Function ConsultarCodigosExistentes(codigos As IEnumerable(Of String)) As HashSet(Of String)
 
         Return MetodosGerais.PreCarregarCodigos(codigos,
-            Function(chaves) Me.ConsultarUsuariosPorChaves(chaves).GetDataTable(),
+            Function(chaves) Me.ConsultarUsuariosPorChaves(String.Join("', '", codigos.ToArray())).GetDataTable(),
             "login_usr")
     End Function
 

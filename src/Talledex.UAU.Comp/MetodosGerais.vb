@@ -3136,9 +3136,9 @@ WHERE  class = 1
 
     ''' <summary>
     ''' Codes are trimmed, blanks dropped and duplicates removed, and then all are sent in one
-    ''' query. consultaBatch receives them joined as A','B','C and supplies the outer quotes, as in
-    ''' IN ('{0}'). The returned set matches case-insensitively, and no query runs for an empty
-    ''' list.
+    ''' query. consultaBatch receives them joined as A','B','C, each with its quotes doubled, and
+    ''' supplies the outer quotes, as in IN ('{0}'). The returned set matches case-insensitively,
+    ''' and no query runs for an empty list.
     ''' </summary>
     Public Shared Function PreCarregarCodigos(codigos As IEnumerable(Of String), consultaBatch As Func(Of String, DataTable), campoCodigo As String) As HashSet(Of String)
         Dim retorno As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
@@ -3151,7 +3151,7 @@ WHERE  class = 1
 
         If listaCodigos.Count = 0 Then Return retorno
 
-        Dim joined = String.Join("','", listaCodigos.ToArray())
+        Dim joined = String.Join("','", listaCodigos.Select(Function(c) c.Replace("'", "''")).ToArray())
         Dim entidades = consultaBatch(joined)
 
         For Each row As DataRow In entidades.Rows
@@ -3180,7 +3180,7 @@ WHERE  class = 1
 
         If listaCodigos.Count = 0 Then Return retorno
 
-        Dim joined = String.Join("','", listaCodigos.ToArray())
+        Dim joined = String.Join("','", listaCodigos.Select(Function(c) c.Replace("'", "''")).ToArray())
         Dim entidades = consultaBatch(joined)
 
         For Each row As DataRow In entidades.Rows

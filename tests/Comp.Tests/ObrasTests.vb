@@ -274,6 +274,21 @@ Public Class ObrasTests
     End Sub
 
     ''' <summary>
+    ''' 004 MetodosGerais.PreCarregarCodigos, through the code lookups of supplies and compositions that 025
+    ''' AtualizacaoInsumosEmLote makes (and that of logins): a code with an apostrophe is found with the other codes of the list.
+    ''' </summary>
+    <Fact>
+    Public Sub CodigoComApostrofoEncontradoEntreOsCodigosExistentes()
+        _banco.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('D''AV26520', 'Areia 26520', 'M3'), ('I26521', 'Brita 26521', 'M3');
+                         INSERT INTO Composicoes (Cod_comp, Descr_comp) VALUES ('D''AV26522', 'Reboco 26522');
+                         INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('D''AV2653', 'Ana', 0), ('U26531', 'Rui', 0)")
+
+        Assert.Equal({"D'AV26520", "I26521"}, New Talledex.UAU.Comp.GerInsumosGeral().ConsultarCodigosExistentes({"D'AV26520", "I26521", "I26523"}).OrderBy(Function(c) c, StringComparer.Ordinal))
+        Assert.Equal({"D'AV26522"}, New Talledex.UAU.Comp.GerComposicoes().ConsultarCodigosExistentes({"D'AV26522", "I26521"}))
+        Assert.Equal({"D'AV2653", "U26531"}, New Talledex.UAU.Comp.GerUsuarios().ConsultarCodigosExistentes({"D'AV2653", "U26531"}).OrderBy(Function(c) c, StringComparer.Ordinal))
+    End Sub
+
+    ''' <summary>
     ''' 025 GerGestaoOrcamento.GravarPredPlanServOrcaGe: with the budget stored under two snapshots, the predecessor link copied
     ''' to the second joins that snapshot's rows only, once.
     ''' </summary>
