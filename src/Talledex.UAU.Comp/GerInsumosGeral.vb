@@ -114,6 +114,7 @@ Public Class GerInsumosGeral
 
     Public Function ConsultarInsumosGeralPorChaves(ByVal codigosInsumos As String, Optional ByVal blnFrmParInsumos As Boolean = False) As InsumosGeral
         Dim insumo As New InsumosGeral
+        Dim parametros As New System.Collections.Specialized.ListDictionary
 
         Try
             Dim query As String =
@@ -122,9 +123,9 @@ Public Class GerInsumosGeral
                     LEFT JOIN UnidInsumoGeral
                     ON UnidInsumoGeral.CodIns_UnIns = InsumosGeral.Cod_ins
                     AND UnidInsumoGeral.Padrao_UnIns = 1
-                    WHERE Cod_ins IN (" & IIf(blnFrmParInsumos, codigosInsumos, "'" & Replace(codigosInsumos, "'", "''") & "'") & ")"
+                    WHERE Cod_ins IN (" & If(blnFrmParInsumos, ParametrosDosInsumos(codigosInsumos, parametros), "'" & Replace(codigosInsumos, "'", "''") & "'") & ")"
 
-            insumo.loadDefaultView(query)
+            insumo.LoadFromSql(query, parametros)
 
             Return insumo
         Catch ex As Exception
@@ -876,6 +877,13 @@ Public Class GerInsumosGeral
         Try
             Dim oInsumos As New InsumosGeral
             Dim sqlComando As New Text.StringBuilder
+            Dim parametros As New System.Collections.Specialized.ListDictionary From {
+                {UAUADODBUtil.CriaADODBAParameter("@NumeroOrcamento", SqlDbType.NText), If(String.IsNullOrEmpty(numeroOrcamento), "-1", numeroOrcamento)},
+                {UAUADODBUtil.CriaADODBAParameter("@EmpresaOrcamento", SqlDbType.NText), If(String.IsNullOrEmpty(empresaOrcamento), "-1", empresaOrcamento)},
+                {UAUADODBUtil.CriaADODBAParameter("@NumeroOrcamentoPreco", SqlDbType.NText), If(Not String.IsNullOrEmpty(numeroOrcamentoPreco), numeroOrcamentoPreco, numeroOrcamento)},
+                {UAUADODBUtil.CriaADODBAParameter("@EmpresaOrcamentoPreco", SqlDbType.NText), If(Not String.IsNullOrEmpty(empresaOrcamentoPreco), empresaOrcamentoPreco, empresaOrcamento)},
+                {UAUADODBUtil.CriaADODBAParameter("@NumListaReferencia", SqlDbType.NText), If(String.IsNullOrEmpty(numListaReferencia), "-1", numListaReferencia)}}
+            Dim insumos As String = ParametrosDosInsumos(codInsumos, parametros)
 
             sqlComando.Append(
             $"SELECT DISTINCT [Cod_ins],
@@ -902,9 +910,9 @@ Public Class GerInsumosGeral
                                             ON  [InsumosGeral].[Cod_ins] = [UnidInsumoGeral].[CodIns_UnIns]
                                             AND [UnidInsumoGeral].[Padrao_UnIns] = 1 
                                         LEFT JOIN Orcamento orca 
-                                          ON orca.Empresa_orc = {If(String.IsNullOrEmpty(empresaOrcamento), -1, empresaOrcamento)} 
+                                          ON orca.Empresa_orc = @EmpresaOrcamento 
                                           AND orca.Obra_orc = '{If(String.IsNullOrEmpty(obraOrcamento), -1, Replace(obraOrcamento, "'", "''"))}' 
-                                          AND orca.Cod_orc = {If(String.IsNullOrEmpty(numeroOrcamento), -1, numeroOrcamento)} "
+                                          AND orca.Cod_orc = @NumeroOrcamento "
             )
             If String.IsNullOrEmpty(numeroOrcamento) Then
                 sqlComando.Append(
@@ -916,8 +924,8 @@ Public Class GerInsumosGeral
                 sqlComando.Append(
                 $" LEFT JOIN [InsumoOrca]           AS [InsumoOrca]
                                   ON  [InsumosGeral].[Cod_ins] = [InsumoOrca].[CodIns_InsO]
-                                  AND [InsumoOrca].[CodOrc_InsO] = {numeroOrcamento}
-                                  AND [InsumoOrca].[Empresa_InsO] = {empresaOrcamento}
+                                  AND [InsumoOrca].[CodOrc_InsO] = @NumeroOrcamento
+                                  AND [InsumoOrca].[Empresa_InsO] = @EmpresaOrcamento
                                   AND [InsumoOrca].[Obra_InsO] = '{Replace(obraOrcamento, "'", "''")}' "
                 )
             End If
@@ -932,8 +940,8 @@ Public Class GerInsumosGeral
                 sqlComando.Append(
                 $" LEFT JOIN [CinsOrca]             AS [CinsOrca]
                                   ON  [InsumosGeral].[Cod_ins] = [CinsOrca].[Ins_cio]
-                                  AND [CinsOrca].[NumOrca_cio] = {If(Not String.IsNullOrEmpty(numeroOrcamentoPreco), numeroOrcamentoPreco, numeroOrcamento)}
-                                  AND [CinsOrca].[Empresa_cio] = {If(Not String.IsNullOrEmpty(empresaOrcamentoPreco), empresaOrcamentoPreco, empresaOrcamento)} 
+                                  AND [CinsOrca].[NumOrca_cio] = @NumeroOrcamentoPreco
+                                  AND [CinsOrca].[Empresa_cio] = @EmpresaOrcamentoPreco 
                                   AND [CinsOrca].[Obra_cio] = '{Replace(If(Not String.IsNullOrEmpty(obraOrcamentoPreco), obraOrcamentoPreco, obraOrcamento), "'", "''")}'"
                 )
             End If
@@ -945,7 +953,7 @@ Public Class GerInsumosGeral
             sqlComando.Append(
             $" LEFT JOIN [ItensListaPrecoReferencia] AS [ItensListaPrecoReferencia]
                                   ON  [InsumosGeral].[Cod_ins] = [ItensListaPrecoReferencia].[CodIns_ilpr]
-                                  AND [ItensListaPrecoReferencia].[NumLista_ilpr] = {If(String.IsNullOrEmpty(numListaReferencia), -1, numListaReferencia)} "
+                                  AND [ItensListaPrecoReferencia].[NumLista_ilpr] = @NumListaReferencia "
             )
 
             sqlComando.Append(
@@ -1032,20 +1040,20 @@ Public Class GerInsumosGeral
                                                     ON  Empresa_Item = EmpObr.Empresa
                                         WHERE  (
                                                    (
-                                                       ({MontarFiltroDatasProc(dataInicioProc, dataFimProc)})
+                                                       ({MontarFiltroDatasProc(dataInicioProc, dataFimProc, parametros)})
                                                    )
                                                )
-                                               AND ITENS_PROC.CodInsProc_Item IN ({codInsumos})
+                                               AND ITENS_PROC.CodInsProc_Item IN ({insumos})
                                     )                           AS [Itens_proc]
                                     ON  [InsumosGeral].[Cod_ins] = [Itens_proc].[CodIns_Proc]
-                        WHERE  [InsumosGeral].[Cod_ins] IN ({codInsumos})
+                        WHERE  [InsumosGeral].[Cod_ins] IN ({insumos})
 
                         ORDER BY
                                [Cod_ins] ASC,
                                [NumProc_Item] ASC"
             )
 
-            oInsumos.loadDefaultView(sqlComando.ToString)
+            oInsumos.LoadFromSql(sqlComando.ToString, parametros)
 
             Return oInsumos
         Catch ex As Exception
@@ -1056,6 +1064,7 @@ Public Class GerInsumosGeral
     Public Function ConsultarPrecosParaPrecoMetaInsumos(codInsumos As String, Optional ByVal empresaObra As String = "", Optional ByVal numeroOrcamento As String = "", Optional ByVal empresaOrcamento As String = "", Optional ByVal obraOrcamento As String = "", Optional ByVal numeroOrcamentoPreco As String = "", Optional ByVal empresaOrcamentoPreco As String = "", Optional ByVal obraOrcamentoPreco As String = "", Optional ByVal dataInicioProc As String = "", Optional ByVal dataFimProc As String = "", Optional ByVal numListaReferencia As String = "") As InsumosGeral
         Try
             Dim oInsumos As New InsumosGeral
+            Dim parametros As New System.Collections.Specialized.ListDictionary
 
             With oInsumos
                 .Query.Distinct = True
@@ -1223,10 +1232,10 @@ Public Class GerInsumosGeral
     ON  Empresa_Item = EmpObr.Empresa 
  WHERE ( 
 ( 
-    (" & MontarFiltroDatasProc(dataInicioProc, dataFimProc) & ") 
+    (" & MontarFiltroDatasProc(dataInicioProc, dataFimProc, parametros) & ") 
  ) 
 )     
-AND ITENS_PROC.CodInsProc_Item IN (" & codInsumos & ")", "Itens_proc", Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin, True)
+AND ITENS_PROC.CodInsProc_Item IN (" & ParametrosDosInsumos(codInsumos, parametros) & ")", "Itens_proc", Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin, True)
                 .Joins("Itens_proc").AddJoinCondition(.Joins("UnidInsumoGeral"), Talledex.UAU.Repositorio.UnidInsumoGeral.Parameters.CodIns_UnIns, WhereParameter.Operand.Equal).JoinColumn = "CodInsProc_Item"
                 .Joins("Itens_proc").AddJoinCondition(.Joins("UnidInsumoGeral"), Talledex.UAU.Repositorio.UnidInsumoGeral.Parameters.CodUn_UnIns, WhereParameter.Operand.Equal).JoinColumn = "UnidProc_Item"
 
@@ -1236,7 +1245,11 @@ AND ITENS_PROC.CodInsProc_Item IN (" & codInsumos & ")", "Itens_proc", Talledex.
                 .Query.AddOrderBy(InsumosGeral.ColumnNames.Cod_ins, WhereParameter.Dir.ASC)
                 .Query.AddOrderBy("CodUn_UnIns", WhereParameter.Dir.ASC)
                 .Query.AddOrderBy("NumProc_Item", WhereParameter.Dir.ASC)
-                .Query.Load("AND")
+                Dim sql As String = .Query.GenerateSQL("AND")
+                For Each parametro As UAUADODB.Parameter In .Query.QueryParameters
+                    parametros.Add(parametro, parametro.Value)
+                Next
+                .LoadFromSql(sql, parametros)
             End With
 
             Return oInsumos
@@ -1245,10 +1258,25 @@ AND ITENS_PROC.CodInsProc_Item IN (" & codInsumos & ")", "Itens_proc", Talledex.
         End Try
     End Function
 
-    Private Function MontarFiltroDatasProc(dataInicioProc As String, dataFimProc As String) As String
+    Private Function MontarFiltroDatasProc(dataInicioProc As String, dataFimProc As String, parametros As System.Collections.Specialized.ListDictionary) As String
         If String.IsNullOrEmpty(dataInicioProc) OrElse String.IsNullOrEmpty(dataFimProc) Then Return "1 = 1"
-        Return "(Data_Proc >= " & dataInicioProc & " AND Data_Proc <= " & dataFimProc & ")" &
-               " OR (DataProc_Pag >= " & dataInicioProc & " AND DataProc_Pag <= " & dataFimProc & ")"
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@DataInicioProc", SqlDbType.NText), dataInicioProc.Trim().Trim("'"c))
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@DataFimProc", SqlDbType.NText), dataFimProc.Trim().Trim("'"c))
+        Return "(Data_Proc >= @DataInicioProc AND Data_Proc <= @DataFimProc)" &
+               " OR (DataProc_Pag >= @DataInicioProc AND DataProc_Pag <= @DataFimProc)"
+    End Function
+
+    ''' <summary>
+    ''' Each code of a list written as SQL text ('A','B' or A,B) goes into parametros as @Insumo0, @Insumo1, ...;
+    ''' their names come back between commas, for IN ( ).
+    ''' </summary>
+    Private Function ParametrosDosInsumos(codInsumos As String, parametros As System.Collections.Specialized.ListDictionary) As String
+        Dim nomes As New List(Of String)
+        For Each codigo As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(If(codInsumos, ""), "'((?:[^']|'')*)'|[^,\s']+")
+            nomes.Add("@Insumo" & nomes.Count)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter(nomes.Last(), SqlDbType.NText), If(codigo.Groups(1).Success, codigo.Groups(1).Value.Replace("''", "'"), codigo.Value))
+        Next
+        Return String.Join(", ", nomes)
     End Function
 
     Public Function ValidarListaDatasLeadTime(listaItemPedido As List(Of ItemPedidoValidacao), empresa As Short, obra As String) As List(Of ItemPedidoValidacao)
