@@ -832,8 +832,13 @@ Public Class GerContabil
     Public Function ConsultarEmpresasPorPeriodoMascaraNotINEmpresas(anoFiscal As Integer, mascara As Integer, empresas As String) As Recordset
         Dim consultaEmpresas As New MascaraGeralEmpresa
         Dim strConsulta As String
+        Dim parametros As New System.Collections.Specialized.ListDictionary
 
         Try
+            For Each empresa In empresas.Split(","c)
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa" & parametros.Count, SqlDbType.Int), CInt(empresa))
+            Next
+
             strConsulta = "SELECT Codigo_emp AS Empresa_ace, Desc_emp, MascaraPlcEmp.Num_msc AS NumMsc_ace, MascaraPlcEmp.Descr_msc, 
        MascaraPlcEmp.Ano_msc AS Ano_ace
 FROM Empresas  
@@ -848,10 +853,10 @@ WHERE Ano_msc = " & anoFiscal & vbNewLine
                 strConsulta = strConsulta & "AND Num_msc = " & mascara & vbNewLine
             End If
 
-            strConsulta = strConsulta & $"	AND Codigo_emp NOT IN ({empresas})
+            strConsulta = strConsulta & $"	AND Codigo_emp NOT IN ({String.Join(", ", parametros.Keys.Cast(Of UAUADODB.Parameter)().Select(Function(p) p.Name))})
 ORDER BY Empresas.Codigo_emp"
 
-            Return consultaEmpresas.ExecuteSql(strConsulta)
+            Return consultaEmpresas.ExecuteSql(strConsulta, parametros)
         Catch ex As Exception
             Throw
         End Try
@@ -1335,7 +1340,7 @@ ORDER BY Empresas.Codigo_emp"
                 strLancamentosManual = "SELECT NumMsc_dre, Ano_dre, Parte_dre, Grupo_dre, Sinal, UsarSinalSaldo_dre, ContasInner.Descricao, COALESCE(SUM(SaldoAtual), 0) AS Saldo, 0 AS SaldoSocietario" &
                                 IIf(buscarAgrupadores, " , Conta" & IIf(gerarSPED And gerarPorCentroCusto, ", Obra_lf", "") & ", Tipo_plc", "") &
                                 ", Ordem_dre, Ordem_dreg" & vbNewLine &
-                                " FROM" & IIf(gerarSPED, " fn_MontarDRE_SPED", " fn_MontarDRE") & "(" & numeroMascara & ", '" & empresas & "', " & anoFiscal & ", " & strDataINI & "," & strDataFIM & "," & strMes & ", '" & obraSCP & "' )" &
+                                " FROM" & IIf(gerarSPED, " fn_MontarDRE_SPED", " fn_MontarDRE") & "(" & numeroMascara & ", '" & Replace(empresas, "'", "''") & "', " & anoFiscal & ", " & strDataINI & "," & strDataFIM & "," & strMes & ", '" & Replace(obraSCP, "'", "''") & "' )" &
                                 vbNewLine &
                                 " RIGHT JOIN (" & vbNewLine
 
@@ -1377,7 +1382,7 @@ ORDER BY Empresas.Codigo_emp"
                 strLancamentosSocietario = "SELECT NumMsc_dre, Ano_dre, Parte_dre, Grupo_dre, Sinal, UsarSinalSaldo_dre, ContasInner.Descricao, 0 AS Saldo, COALESCE(SUM(SaldoAtual), 0) AS SaldoSocietario" &
                                 IIf(buscarAgrupadores, " , Conta " & IIf(gerarSPED And gerarPorCentroCusto, ", Obra_lf", "") & ", Tipo_plc", "") &
                                 ", Ordem_dre, Ordem_dreg " & vbNewLine &
-                                " FROM" & IIf(gerarSPED, " fn_MontarDRESocietario_SPED", " fn_MontarDRESocietario") & "(" & numeroMascara & ", '" & empresas & "', " & anoFiscal & ", " & strDataINI & "," & strDataFIM & "," & strMes & ")" &
+                                " FROM" & IIf(gerarSPED, " fn_MontarDRESocietario_SPED", " fn_MontarDRESocietario") & "(" & numeroMascara & ", '" & Replace(empresas, "'", "''") & "', " & anoFiscal & ", " & strDataINI & "," & strDataFIM & "," & strMes & ")" &
                                 vbNewLine &
                                 " RIGHT JOIN (" & vbNewLine
 
@@ -1490,10 +1495,10 @@ ORDER BY Empresas.Codigo_emp"
         Try
             If tipoDeBalanco = 0 Then 'MANUAL
                 sql = " SELECT NumMsc_bal, Ano_bal, Desc_bal AS Descricao, SUM(Saldo12) AS Saldo" _
-                    & " FROM Fn_PlanoDeContasAnual(" & numeroMascara & ",'" & empresas & "', " & anoFiscal & ", " & periodo & ", '')"
+                    & " FROM Fn_PlanoDeContasAnual(" & numeroMascara & ",'" & Replace(empresas, "'", "''") & "', " & anoFiscal & ", " & periodo & ", '')"
             Else ' PERSONALIZADO
                 sql = " SELECT NumMsc_bal, Ano_bal, Desc_bal AS Descricao, SUM(Saldo12) AS Saldo" _
-                            & " FROM Fn_PlanoDeContasSocietarioAnual(" & numeroMascara & ",'" & empresas & "', " & anoFiscal & ", " & periodo & ", '')"
+                            & " FROM Fn_PlanoDeContasSocietarioAnual(" & numeroMascara & ",'" & Replace(empresas, "'", "''") & "', " & anoFiscal & ", " & periodo & ", '')"
             End If
             sql = sql & " RIGHT JOIN ("
             sql = sql & "     SELECT * FROM ("
