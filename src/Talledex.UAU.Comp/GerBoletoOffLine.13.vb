@@ -54,6 +54,11 @@ Partial Public Class GerBoletoOffLine
 #End Region
 #Region "Importação Boleto Online"
 
+    ' The account the web service's sync calls send: appSettings UsuarioWsGeral and SenhaWsGeral, the built-in one
+    ' when they are not set.
+    Private Shared ReadOnly UsuarioServicoGeral As String = If(System.Configuration.ConfigurationManager.AppSettings("UsuarioWsGeral"), "root")
+    Private Shared ReadOnly SenhaServicoGeral As String = If(System.Configuration.ConfigurationManager.AppSettings("SenhaWsGeral"), "iupii")
+
 #Region "ImportarBoleto"
     ''' <summary>
     ''' Returns True when the server has nothing new or the import succeeds, and False when the
@@ -70,7 +75,7 @@ Partial Public Class GerBoletoOffLine
 
         Try
             ' A Nothing reply means there is nothing to import and counts as success.
-            XmlElementBoletosOff = ServicoGeral.ObtemCargaDeBoletos("root", "iupii", DataUltimoSincronismo)
+            XmlElementBoletosOff = ServicoGeral.ObtemCargaDeBoletos(UsuarioServicoGeral, SenhaServicoGeral, DataUltimoSincronismo)
 
             If XmlElementBoletosOff Is Nothing Then Return True
 
@@ -115,7 +120,7 @@ Partial Public Class GerBoletoOffLine
             ' the sync date still advances.
             If XmlBoletosReimp Is Nothing Then Return True
 
-            TextoRetorno = ServicoGeral.AtualizaDadosBoletosReimpressos("root", "iupii", XmlBoletosReimp)
+            TextoRetorno = ServicoGeral.AtualizaDadosBoletosReimpressos(UsuarioServicoGeral, SenhaServicoGeral, XmlBoletosReimp)
 
             ' The service signals success with an empty or Nothing reply. Any other text is
             ' its error message, which is logged.
