@@ -36,6 +36,12 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                       Optional strForm As String = "") As Boolean
 
             Try
+                'Os códigos entram entre aspas em todo SQL montado aqui e no UAUObras que os recebe: as aspas são dobradas uma vez aqui (o RetornaSQLContratoVincPorItemIncos, que as dobra ele mesmo, recebe os códigos como vieram); os números que chegam como texto são lidos como números
+                strObra = Replace(strObra, "'", "''") : strInsumoProc = Replace(strInsumoProc, "'", "''") : usuario = Replace(usuario, "'", "''")
+                strItemPlOr = Replace(strItemPlOr, "'", "''") : strCompOr = Replace(strCompOr, "'", "''") : strInsumoPLOr = Replace(strInsumoPLOr, "'", "''")
+                strItemPlDest = Replace(strItemPlDest, "'", "''") : strCompDest = Replace(strCompDest, "'", "''") : strInsumoPLDest = Replace(strInsumoPLDest, "'", "''")
+                lngContratoOr = CLng(lngContratoOr) : lngProdOr = CLng(lngProdOr) : lngProdDest = CLng(lngProdDest)
+
                 Dim rs As UAUADODB.Recordset
                 Dim rsAdSI As UAUADODB.Recordset
                 Dim rsItensContrato As UAUADODB.Recordset
@@ -459,7 +465,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                 'pegar pra vincular tudo ou parte
                                 strSelect = " SELECT * FROM ( " & vbNewLine
 
-                                strSelect = strSelect & UAUAlmox.RetornaSQLContratoVincPorItemIncos(lngEmpresa, strObra, CLng(vetItens(i)), "", False, True, CLng(vetAdSi(j)(0)), strInsumoPLDest, strCompDest, strItemPlDest, CLng(lngProdDest), lngContratoDest) & vbNewLine
+                                strSelect = strSelect & UAUAlmox.RetornaSQLContratoVincPorItemIncos(lngEmpresa, Replace(strObra, "''", "'"), CLng(vetItens(i)), "", False, True, CLng(vetAdSi(j)(0)), Replace(strInsumoPLDest, "''", "'"), Replace(strCompDest, "''", "'"), Replace(strItemPlDest, "''", "'"), CLng(lngProdDest), lngContratoDest) & vbNewLine
 
                                 strSelect = strSelect & " ) Tabela " & vbNewLine
                                 strSelect = strSelect & " ORDER BY Empresa_itsi, Obra_itsi, Contrato_itsi, Item_itsi "
