@@ -103,7 +103,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     vetItens.Add(lngContrato)
                     blnPrim = False
                 Else
-                    For Each s As String In New ArrayList(vetItens)
+                    For Each s As Object In New ArrayList(vetItens)
                         strSelect = "SELECT * FROM ContratoPL" &
                                     " WHERE Empresa_ContPL = " & lngEmpresa & " AND CodCont_ContPL = " & s
 
