@@ -179,7 +179,7 @@ Namespace AtualizacaoAutomatica
                 OnExecutandoAcao("   Enviando dados de log sql! ... ")
                 trans.BeginTransaction()
 
-                SuporteNetSite.AtuAutomatica(0).AtualizarLogSqlTempBufferAsync(strCompactada)
+                SuporteNetSite.AtuAutomatica(0).AtualizarLogSqlTempBuffer(strCompactada)
 
                 OnExecutandoAcao("   Excluindo os logs sql ... ")
 
