@@ -346,7 +346,7 @@ Partial Public Class GerBoleto
                 End If
 
                 'COLOCAR TODOS SEPARADOS POR [|] CADA UM
-                mensagens.ArrayMensagem.SetValue(mensagem, 0)
+                mensagens.ArrayMensagem.SetValue(mensagem, nParc)
                 ' Each message contributes 37 fields in a fixed order, each followed by "|".
                 ' Adding, removing or reordering one shifts the position of every later field.
                 Dim tstrCampo As String = String.Empty
