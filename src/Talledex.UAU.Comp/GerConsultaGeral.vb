@@ -1,5 +1,6 @@
 Imports System.Collections.Specialized
 Imports System.Text
+Imports System.Text.RegularExpressions
 Imports UAUADODB
 Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.DAL
@@ -631,6 +632,7 @@ Public Class GerConsultaGeral
     Public Sub InserirConsultaGeral(ByVal InfoConsultaGeral As ConsultaGeralInfo, ByRef vetParametro() As ParametroGeralInfo, Optional ByRef NovoCodigoConsulta As Integer = 0)
         Dim ObjConsultas As New ConsultaGeral
         Dim strSQL As String
+        Dim pars As New ListDictionary
         Dim objTrans As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
 
         Try
@@ -650,7 +652,7 @@ Public Class GerConsultaGeral
 
                 If Not ValidarInfoParametro(vetParametro) Then Throw New ExceptionValidacaoUAU("Parametro(s) da consulta inválido(s) !" & vbCrLf & "É necessário informar todos os dados para validar consulta.")
 
-                strSQL = MontarConsultaDados(InfoConsultaGeral.ClausulaSql_cgr, vetParametro)
+                strSQL = MontarConsultaDados(InfoConsultaGeral.ClausulaSql_cgr, vetParametro, pars)
 
                 'Valida se tem algum comando SQL que não é permitido 
                 If Not ValidarParametroSQL(strSQL) Then Throw New ExceptionValidacaoUAU("Há comando(s) SQL na clausula que não é permitido ! " & vbCrLf & vbCrLf & "Ex.: UPDATE ou DELETE ou INSERT")
@@ -659,7 +661,7 @@ Public Class GerConsultaGeral
             End If
 
             'Valida a consulta SQL
-            If IsNothing(ValidarConsultaSQL(strSQL)) Then Throw New ExceptionValidacaoUAU("Para gravação da consulta, é necessário que sejá uma consulta válida !")
+            If IsNothing(ValidarConsultaSQL(strSQL, pars)) Then Throw New ExceptionValidacaoUAU("Para gravação da consulta, é necessário que sejá uma consulta válida !")
 
             ' Inicia a transação
             objTrans.BeginTransaction()
@@ -1279,12 +1281,12 @@ Public Class GerConsultaGeral
         Return True
     End Function
 
-    Public Function ValidarConsultaSQL(ByVal strSQL As String) As Recordset
+    Public Function ValidarConsultaSQL(ByVal strSQL As String, Optional ByVal pars As ListDictionary = Nothing) As Recordset
         Dim objSQL As SqlClientEntity
 
         Try
             objSQL = New SqlClientEntity
-            Return objSQL.LoadSqlRecordset(strSQL, Nothing, CommandTypeEnum.adCmdStoredProc)
+            Return objSQL.LoadSqlRecordset(strSQL, pars, CommandTypeEnum.adCmdStoredProc)
         Catch ex As Exception
             Throw New ExceptionValidacaoUAU("Cláusula SQL não pode ser executada, possui informação inválida." & vbCrLf & vbCrLf & "Descrição: " & Err.Description)
         End Try
@@ -1294,18 +1296,19 @@ Public Class GerConsultaGeral
 
 #Region "Métodos de alteração de dados pra execução"
     Public Function ExecutarConsulta(ByVal strSql As String, ByRef vetParametro() As IParametroGeralInfo) As Recordset
+        Dim pars As New ListDictionary
 
         Try
             If Trim(strSql) = "" Then Throw New ExceptionValidacaoUAU("Clausula SQL não informada !")
 
             If Not IsNothing(vetParametro) Then
-                strSql = MontarConsultaDados(Trim(strSql), vetParametro)
+                strSql = MontarConsultaDados(Trim(strSql), vetParametro, pars)
             End If
 
             'Valida se tem algum comando SQL que não é permitido 
             If Not ValidarParametroSQL(strSql) Then Throw New Exception("Há comando(s) SQL na clausula que não é permitido ! " & vbCrLf & vbCrLf & "Ex.: UPDATE ou DELETE ou INSERT")
 
-            Return ValidarConsultaSQL(strSql)
+            Return ValidarConsultaSQL(strSql, pars)
         Catch ex As Exception
             Throw
         End Try
@@ -1315,15 +1318,16 @@ Public Class GerConsultaGeral
     Public Function ExecutarConsultaDataSet(ByVal strSql As String, ByRef vetParametro() As IParametroGeralInfo) As DataSet
         Try
             Dim rsDados As New Recordset
+            Dim pars As New ListDictionary
             If Trim(strSql) = "" Then Throw New ExceptionValidacaoUAU("Clausula SQL não informada !")
 
-            If Not IsNothing(vetParametro) Then strSql = MontarConsultaDados(Trim(strSql), vetParametro)
+            If Not IsNothing(vetParametro) Then strSql = MontarConsultaDados(Trim(strSql), vetParametro, pars)
 
             'Valida se tem algum comando SQL que não é permitido 
             If Not ValidarParametroSQL(strSql) Then Throw New Exception("Há comando(s) SQL na clausula que não é permitido ! " & vbCrLf & vbCrLf & "Ex.: UPDATE ou DELETE ou INSERT")
             'Busca a queryString da consulta e executa
 
-            rsDados = ValidarConsultaSQL(strSql)
+            rsDados = ValidarConsultaSQL(strSql, pars)
             Return RetornaDataSet(rsDados, "consultaGeral")
 
         Catch ex As Exception
@@ -1345,14 +1349,14 @@ Public Class GerConsultaGeral
 
     End Function
 
-    Private Function MontarConsultaDados(ByVal strSQL As String, ByRef vetParametro() As IParametroGeralInfo) As String
+    Private Function MontarConsultaDados(ByVal strSQL As String, ByRef vetParametro() As IParametroGeralInfo, ByVal pars As ListDictionary) As String
         Dim pastaParam As IParametroGeralInfo
 
         For Each pastaParam In vetParametro
             If Not ValidarValorParametro(pastaParam.Tipo_Ipgr, pastaParam.Valor_Ipgr) Then
                 Throw New ExceptionValidacaoUAU("Valor do paramêtro " & pastaParam.Parametro_Ipgr & " é inválido!")
             End If
-            strSQL = SubstituirParametroConsulta(strSQL, RetornaParametrizado(pastaParam.Parametro_Ipgr), pastaParam.Tipo_Ipgr, pastaParam.Valor_Ipgr)
+            strSQL = SubstituirParametroConsulta(strSQL, RetornaParametrizado(pastaParam.Parametro_Ipgr), pastaParam.Tipo_Ipgr, pastaParam.Valor_Ipgr, pars)
         Next
 
         Return strSQL
@@ -1363,7 +1367,7 @@ Public Class GerConsultaGeral
     End Function
 
 
-    Public Function SubstituirParametroConsulta(ByVal strSQL As String, ByVal strParametro As String, ByVal etpTipo As EnumTipoParametro, ByVal strValor As String) As String
+    Public Function SubstituirParametroConsulta(ByVal strSQL As String, ByVal strParametro As String, ByVal etpTipo As EnumTipoParametro, ByVal strValor As String, ByVal pars As ListDictionary) As String
         Dim strRetorno As String
         Dim strAno As String
         Dim dt As Date
@@ -1391,10 +1395,30 @@ Public Class GerConsultaGeral
                 strRetorno = Replace(strSQL, strParametro, Str(CDbl(strValor)))
 
             Case Else
-                strRetorno = Replace(strSQL, strParametro, strValor)
+                ' Os itens da escolha ('1','2|3' ou 1,2) vão como parâmetros; só os números ficam no texto
+                strRetorno = Replace(strSQL, strParametro, ParametrizarItens(strValor, pars))
         End Select
 
         Return strRetorno
+    End Function
+
+    Private Function ParametrizarItens(ByVal strValor As String, ByVal pars As ListDictionary) As String
+        Dim itens As New List(Of String)
+        Dim strItem As String
+
+        If Trim(strValor) = "" Then Return strValor
+        For Each item As Match In Regex.Matches(strValor, "'([^']|'')*'|[^,'\s]([^,']*[^,'\s])?")
+            strItem = item.Value
+            If Regex.IsMatch(strItem, "^-?[0-9.|]+$") Then
+                itens.Add(strItem)
+            Else
+                If strItem.StartsWith("'") Then strItem = Mid(strItem, 2, Len(strItem) - 2).Replace("''", "'")
+                itens.Add("@ParamCG" & pars.Count)
+                pars.Add(UAUADODBUtil.CriaADODBAParameter("@ParamCG" & pars.Count, SqlDbType.NVarChar, Math.Max(Len(strItem), 1)), strItem)
+            End If
+        Next
+
+        Return String.Join(",", itens)
     End Function
 #End Region
 
