@@ -1,6 +1,7 @@
 ' The slips of a sale for reprinting (043 BoletoServices/ConsultarBoletosReimpressao, 004's GerBoleto): result columns
 ' given as "Boleto].[Column" and a tear-off comparison given no value, on the stand-in; the detail record of Itau's automatic
-' debit file (018's GerBoleto).
+' debit file (018's GerBoleto); a slip's message added to a message set that holds one
+' (004's GerBoleto.MontarMensagens).
 <Collection("Banco")>
 Public Class BoletosTests
     Private ReadOnly _banco As BancoFixture
@@ -62,4 +63,32 @@ Public Class BoletosTests
         Dim linha = New Talledex.UAU.Vendas.Gerenciadores.GerBoleto().DetalheDebitoAutomaticoItau("1234", "56789", "", "Cliente", #1/10/2030#, "12345678000195", "0", "1", "900", 150.25, 0)
         Assert.Equal("240 000000000015025", $"{linha.Length} {linha.Substring(119, 15)}")
     End Sub
+
+    ''' <summary>
+    ''' GerBoleto.MontarMensagens given a message set that already holds a message adds the slip's message after it: both
+    ''' are in the set and in the assembled text.
+    ''' </summary>
+    <Fact>
+    Public Sub MensagensDoBoletoSomamANovaAsQueJaVieram()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31655, 'Emp 31655')")
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31655, 'M3165', 'Vila 31655')")
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31658, 'Lia')")
+        _banco.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (31656, 'Banco 31656')")
+        _banco.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('M9', 'Mensal')")
+        _banco.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (31657, 31656, 31658, 31655)")
+        _banco.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (31657, 31656, 3, 'M9', 1, 31655, 'M3165', 7, 100)")
+        _banco.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'M9', 1, 31655, 'M3165', 7, '2024-02-10', 12)")
+
+        Dim anterior As New Talledex.UAU.Comp.Boletos.GerBoleto.Mensagem
+        For Each campo In GetType(Talledex.UAU.Comp.Boletos.GerBoleto.Mensagem).GetProperties().Where(Function(p) p.PropertyType Is GetType(String) AndAlso p.CanWrite)
+            campo.SetValue(anterior, "1234")
+        Next
+        Dim mensagens = New Talledex.UAU.Comp.Boletos.GerBoleto().MontarMensagens(31655, 31656, "31657", False,
+            New Talledex.UAU.Comp.Boletos.GerBoleto.MensagensBoleto With {.ArrayMensagem = {anterior}})
+
+        Assert.Equal(2, mensagens.ArrayMensagem.Length)
+        Assert.Contains("M3165", mensagens.ArrayMensagem(1).CodigoObra)
+        Assert.Contains("M3165", mensagens.MensagemMontada)
+    End Sub
 End Class
+
