@@ -285,7 +285,7 @@ Partial Public Class GerAcompExecContrato
                         If sequenciasEstrutura <> "" AndAlso sequenciasEstrutura.Trim <> "0" Then
                             .Append(" AND ((e.CodItem_est IN (" & sequenciasEstrutura & ")")
                             .Append("   AND Cod_aec IN (" & codigosAcompanhamentos & "))")
-                            .Append("    OR (e.CodItem_est < " & sequenciasEstrutura & "))")
+                            .Append("    OR (e.CodItem_est < " & sequenciasEstrutura.Replace(",", " OR e.CodItem_est < ") & "))")
                         ElseIf sequencia.Trim <> "" AndAlso sequencia.Trim <> "0" Then
                             .Append(" AND ((e.Sequencia_est = " & sequencia)
                             .Append("   AND Cod_aec IN (" & codigosAcompanhamentos & "))")

@@ -116,4 +116,21 @@ Public Class ContratosTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The SQL of a follow-up's data (GerarSqlParaConsultarDadosDoAcompanhamento) for follow-up 1 narrowed to the
+    ''' structures E1 and E2: the item and the structure E1 it followed up come back.
+    ''' </summary>
+    <Fact>
+    Public Sub DadosDoAcompanhamentoFiltradosPorVariasEstruturas()
+        _banco.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont) VALUES (5252, 52, 'O52')")
+        _banco.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Descr_itens, Qtde_itens, Preco_itens) VALUES (5252, 52, 1, 'S52', 'Pintura', 10, 5)")
+        _banco.Executar("INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Sequencia_est, Serv_est, Tipo_est, CodItem_est, Qtde_est) VALUES (5252, 52, 1, '1', 'S52', 1, 'E1', 5), (5252, 52, 1, '2', 'S52', 1, 'E2', 5)")
+        _banco.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Status_aec, Qtde_aec, Porc_aec) VALUES (5252, 52, 1, 1, 'S52', '1', 'E1', 0, 2, 40)")
+        Using acompanhamentos As New Talledex.UAU.Comp.GerAcompExecContrato
+            Dim sql = acompanhamentos.GerarSqlParaConsultarDadosDoAcompanhamento(1, 5252, 52, 1, "", 2, "", 0, "", "", "E1,E2", "", 0, False)
+            Dim linhas = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(sql, Nothing, CommandType.Text).Tables(0).Rows.Cast(Of DataRow)()
+            Assert.Equal({"I  2.00", "E E1 2.00"}, linhas.Select(Function(r) $"{r("Origem")} {r("CodItem")} {CDec(r("Qtde_AcMed")):0.00}"))
+        End Using
+    End Sub
+
 End Class
