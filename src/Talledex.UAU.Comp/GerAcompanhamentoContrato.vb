@@ -154,7 +154,8 @@ Public Class GerAcompanhamentoContrato
                                                     .CodItem_aec = CType(item("CodItem_aec"), String),
                                                     .Qtde_aec = CType(item("Qtde_aec"), Double),
                                                     .Porc_aec = CType(item("Porc_aec"), Byte),
-                                                    .Status_aec = CType(item("Status_aec"), Byte)}).ToList()
+                                                    .Status_aec = CType(item("Status_aec"), Byte),
+                                                    .CodMed_aec = If(IsDBNull(item("CodMed_aec")), 0, CType(item("CodMed_aec"), Integer))}).ToList()
 
                 Me._listaAcompanhamento.AddRange(lstAcomp)
             End If
@@ -377,7 +378,7 @@ Public Class GerAcompanhamentoContrato
                 End If
 
                 If blnApenasNaoMedidas Then
-                    If Not IsNothing(item.CodMed_aec) Then
+                    If item.CodMed_aec <> 0 Then
                         Continue For
                     End If
                 End If

@@ -133,4 +133,21 @@ Public Class ContratosTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The follow-ups of a contract read once (GerAcompanhamentoContrato.MontarDadosParaAcompanhamentoDoContrato) and
+    ''' summed by service (ObterQtdeAcompanhadaDoItemLista): 4 not measured and 6 in measurement 3 make 10, and asked
+    ''' for the unmeasured ones only, 4.
+    ''' </summary>
+    <Fact>
+    Public Sub QtdeAcompanhadaSoDosNaoMedidosDeixaOsMedidosDeFora()
+        _banco.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Status_aec, Qtde_aec, Porc_aec, CodMed_aec, CodGeral_aec) VALUES " &
+                        "(5454, 54, 1, 1, 'S54', '', '', 0, 4, 40, NULL, 0), (5454, 54, 2, 1, 'S54', '', '', 2, 6, 60, 3, 0)")
+        Dim acompanhamentos As New Talledex.UAU.Comp.GerAcompanhamentoContrato
+        acompanhamentos.MontarDadosParaAcompanhamentoDoContrato(5454, 54)
+        Dim qtde = Function(apenasNaoMedidas As Boolean) acompanhamentos.ObterQtdeAcompanhadaDoItemLista(5454, 54, "S54", 0, "",
+            Talledex.UAU.Comp.GerAcompanhamentoContrato.TipoItemAcompanhamento.Pai, 2, 0, blnApenasNaoMedidas:=apenasNaoMedidas)
+        Assert.Equal(10.0, qtde(False))
+        Assert.Equal(4.0, qtde(True))
+    End Sub
+
 End Class
