@@ -284,7 +284,7 @@ Partial Public Class GerAnexo
                 intPos = InStr(1, strComandoSql, ";")
                 If intPos = 0 Then intPos = Len(strComandoSql)
                 strComando = Trim(Mid(strComandoSql, 1, intPos))
-                entSql.ExecuteSql(strComando)
+                If strComando <> "" Then entSql.ExecuteSql(strComando)
                 strComandoSql = strComandoSql.Remove(0, intPos)
             Loop
         Catch Ex As Exception

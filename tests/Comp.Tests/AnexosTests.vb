@@ -32,4 +32,13 @@ Public Class AnexosTests
         Assert.True(gravada.Query.Load())
         Assert.Equal(1, gravada.Num_ocv)
     End Sub
+
+    ' A script whose last semicolon is followed by a space (GerAnexo.ExecutarTodosComandos, behind Anexo/ExecutarComandosSql):
+    ' its commands run and nothing is left to fail on.
+    <Fact>
+    Public Sub ComandosComEspacoAposOUltimoPontoEVirgulaSaoExecutados()
+        Call New Talledex.UAU.Comp.GerAnexo().ExecutarTodosComandos("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18101, 'Gil'); UPDATE Pessoas SET Nome_pes = 'Gilda' WHERE Cod_pes = 18101; ")
+
+        Assert.Equal("Gilda", _banco.Consultar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 18101"))
+    End Sub
 End Class
