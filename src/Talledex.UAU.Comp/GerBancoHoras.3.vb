@@ -385,13 +385,14 @@ Public Function PrepararLancamentosDeCompensacao(listaCompensacaoHoras As List(O
             recLanc.TipoLanc_CapRhBH = CodigoTotal
             With recLanc
                 'Formata no padar XX:XX
+                qtdCompCorreta = ob.Compensar
                 If Asc(Left(Right(ob.Compensar, 3), 1)) <> 58 Then
                     qtdCompCorreta = ob.Compensar.Insert(ob.Compensar.Length - 2, ":")
                 End If
 
                 .Quantidade_CapRhBH = convData.ConverterHorasStringParaDecimal(qtdCompCorreta)
 
-                .HorasLanc_CapRhBH = Fix(CInt(Left(ob.Compensar, Len(ob.Compensar) - 2)))
+                .HorasLanc_CapRhBH = Fix(CInt(Left(qtdCompCorreta, Len(qtdCompCorreta) - 3)))
                 .MinutosLanc_CapRhBH = CByte(Right(Left(ob.Compensar, Len(ob.Compensar) - 3) + Right(ob.Compensar, 2), 2))
                 .StatusBanco_CapRhBH = 1
                 .DataAlt_CapRhBH = DateTime.Now

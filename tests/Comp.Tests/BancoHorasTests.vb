@@ -52,4 +52,15 @@ Public Class BancoHorasTests
         Assert.Equal(2, CInt(_banco.Consultar("SELECT COUNT(*) FROM BancoHoraFechamento WHERE Numbh_bchf = 66200")))
         Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM BancoHoraFechamento WHERE Numbh_bchf = 66200 AND MesFechamento_bchf = 3")))
     End Sub
+
+    ' Hours to compensate typed already as "08:30" (GerBancoHoras.PrepararLancamentosDeCompensacao): the entry takes
+    ' 8.5 hours, 8 hours and 30 minutes, as "0830" would give.
+    <Fact>
+    Public Sub CompensacaoComHorasJaComDoisPontosGuardaAsHorasInformadas()
+        _banco.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh) VALUES (66300, 66300, 32764, 'BH663', '66300', 66301)")
+        Dim lancamentos = New Talledex.UAU.Comp.GerBancoHoras().PrepararLancamentosDeCompensacao(New List(Of Talledex.UAU.Comp.Folha.BancoHoras.EntidadeBancoDeHora) From {
+            New Talledex.UAU.Comp.Folha.BancoHoras.EntidadeBancoDeHora With {.NumCapRH = 66300, .MesFolha = "2024-05-01", .Saldo = "10:00", .Compensar = "08:30"}}, "ANA")
+
+        Assert.Equal("8.5 8 30", $"{lancamentos.Quantidade_CapRhBH.ToString(Globalization.CultureInfo.InvariantCulture)} {lancamentos.HorasLanc_CapRhBH} {lancamentos.MinutosLanc_CapRhBH}")
+    End Sub
 End Class
