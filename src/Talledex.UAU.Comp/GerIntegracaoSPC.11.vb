@@ -74,7 +74,7 @@ Partial Public Class GerIntegracaoSPC
 
             config = ObterConfiguracao(idConfiguracao)
 
-            If config Is Nothing Or config.Id = 0 Then
+            If config Is Nothing OrElse config.Id = 0 Then
                 resultadoEnvio.LimparMensagem()
                 msg = String.Format("{0} Configuração não encontrada!.", msg)
                 resultadoEnvio.LimparMensagem()
@@ -84,7 +84,7 @@ Partial Public Class GerIntegracaoSPC
             End If
 
             ' The parcel's company must be among the companies linked to the configuration.
-            If config.Empresas Is Nothing Or config.Empresas.Count = 0 Or Not config.Empresas.Any(Function(x) x.Id = oParcela.Empresa) Then
+            If config.Empresas Is Nothing OrElse config.Empresas.Count = 0 OrElse Not config.Empresas.Any(Function(x) x.Id = oParcela.Empresa) Then
                 resultadoEnvio.LimparMensagem()
                 msg = String.Format("{0} A empresa da parcela não possui configuração de integração vinculada!.", msg)
                 resultadoEnvio.LimparMensagem()

@@ -41,4 +41,22 @@ Public Class AnexosTests
 
         Assert.Equal("Gilda", _banco.Consultar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 18101"))
     End Sub
+
+    ''' <summary>
+    ''' Taking an installment out of SPC Brasil under a configuration number that holds no configuration
+    ''' (GerIntegracaoSPC.ExecutarIntegracaoExcluirSpcBrasil) answers that the configuration was not found.
+    ''' </summary>
+    <Fact>
+    Public Sub ExclusaoSpcBrasilComConfiguracaoInexistenteRespondeNaoEncontrada()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U6501', 'Exclui SPC')")
+        _banco.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U6501', 'CRSPC', 126)")
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, Dtnasc_pes) VALUES (6501, 'Titular 6501', 0, '86288366757', '1980-05-20')")
+        _banco.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, NumEnd_pend, Bairro_pend, Cidade_pend, UF_pend, CEP_pend) VALUES (6501, 1, 'Rua 6501', '10', 'Centro', 'Goiania', 'GO', '74000000')")
+        Dim parcela As New Talledex.UAU.Comp.DTOParcelaTitular With {.Empresa = 6501, .Obra = "S6501", .NumVen = 6501, .TipoPar = "P", .numParc = 1, .NumParcGer = 1, .CodPes = 6501}
+
+        Dim resultado = New Talledex.UAU.Comp.GerIntegracaoSPC().ExecutarIntegracaoExcluirSpcBrasil(parcela, "U6501", 6599, 0, 0, "")
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("Configuração não encontrada", resultado.Mensagem)
+    End Sub
 End Class
