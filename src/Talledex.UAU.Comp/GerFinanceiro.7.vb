@@ -8,7 +8,7 @@ Partial Public Class GerFinanceiro
         Dim objNewAnexo As New GerAnexo
 
         ' The comment is inserted before the links are refreshed, so AtualizarVinculos sees it.
-        objNewAnexo.InserirComentario(intTipoComent, strChave, strMens, DtmCad, usuario, lngEmpresa, strCateg, GerAnexo.TipoSelecaoComentario.Grupo, strUsrGrupSel)
+        objNewAnexo.InserirComentario(intTipoComent, strChave, strMens, DtmCad, usuario, lngEmpresa, strCateg, If(blnUsrGrup, GerAnexo.TipoSelecaoComentario.Grupo, GerAnexo.TipoSelecaoComentario.Usuario), strUsrGrupSel)
         objAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, strChave, lngEmpresa, True)
     End Sub
     Public Function ConsultarDadosProcessosProvisionados(empresa As Short, obra As String, processo As Integer, parcela As Integer) As Repositorio.Parc_Proc

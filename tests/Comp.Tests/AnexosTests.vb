@@ -43,6 +43,17 @@ Public Class AnexosTests
     End Sub
 
     ''' <summary>
+    ''' A private comment written through GerFinanceiro.GravarComentarioEAtualizarImagem with the user-or-group flag off goes to
+    ''' the login given, not to a group of that name.
+    ''' </summary>
+    <Fact>
+    Public Sub ComentarioPrivadoSemFlagDeGrupoVaiParaOUsuarioEscolhido()
+        Call New Talledex.UAU.Comp.GerFinanceiro().GravarComentarioEAtualizarImagem(1, "PROCESSO 6401-OB640", "Aviso", New Date(2024, 3, 5, 10, 0, 0), 0, "", False, "ANA", "ROOT")
+        Assert.Equal("ANA", _banco.Consultar("SELECT UsrLogin_Com FROM Comentario WHERE NumDoc_Com = 'PROCESSO 6401-OB640'"))
+        Assert.Equal("", _banco.Consultar("SELECT CodGrupo_Com FROM Comentario WHERE NumDoc_Com = 'PROCESSO 6401-OB640'"))
+    End Sub
+
+    ''' <summary>
     ''' Taking an installment out of SPC Brasil under a configuration number that holds no configuration
     ''' (GerIntegracaoSPC.ExecutarIntegracaoExcluirSpcBrasil) answers that the configuration was not found.
     ''' </summary>
