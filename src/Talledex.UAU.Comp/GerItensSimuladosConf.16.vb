@@ -329,9 +329,9 @@ Partial Public Class GerItensSimuladosConf
                     qtdeCasasDecimais = "N" & itensComprasCot.GetColumn("QtdeCasasDec")
                     itemCompra = gerCotacao.ConsultarPedidoPorChave(itensComprasCot.GetColumn("Empresa"), itensComprasCot.GetColumn("Obra"), itensComprasCot.GetColumn("Pedido")).GetInfoData()
 
-                    ' Each order number enters listPedidos only once, even when several insumo
-                    ' rows share it. The match is on Cod_ped alone.
-                    If compras.listPedidos.Where(Function(p) p.Cod_ped = itensComprasCot.GetColumn("Pedido")).Count = 0 Then
+                    ' Each company and work enters listPedidos only once, even when several
+                    ' rows or orders share it, as its items go to one new order by company and work.
+                    If compras.listPedidos.Where(Function(p) p.Empresa_ped = itemCompra.Empresa_ped AndAlso p.Obra_ped = itemCompra.Obra_ped).Count = 0 Then
                         listPedido.Add(itemCompra)
                     End If
 

@@ -47,7 +47,7 @@ Partial Public Class GerItensSimuladosConf
 
                     pedidoInfo = gerCotacoes.ConsultarPedidoPorChave(CShort(recCompra.GetColumn("Empresa")), CStr(recCompra.GetColumn("Obra")), CInt(recCompra.GetColumn("Pedido"))).GetInfoData()
 
-                    If pedidosAdicionados.Add(CStr(recCompra.GetColumn("Empresa")) & "|" & CStr(recCompra.GetColumn("Obra")) & "|" & CStr(recCompra.GetColumn("Pedido"))) Then
+                    If pedidosAdicionados.Add(CStr(recCompra.GetColumn("Empresa")) & "|" & CStr(recCompra.GetColumn("Obra"))) Then
                         lsPedidos.Add(pedidoInfo)
                     End If
 

@@ -155,4 +155,23 @@ Public Class ComprasTests
         Assert.Equal({"I7620 1 0", "I7620 2 100", "I7621 1 500", "I7621 2 300"},
                      linhas.Rows.Cast(Of DataRow)().Select(Function(r) $"{r(0)} {r(1)} {Convert.ToDecimal(r(2)):0}"))
     End Sub
+
+    ''' <summary>
+    ''' GerItensSimuladosConf.MontarDadosReaproveitamentoQtdeDescartada: the discarded quantities of two orders of one
+    ''' work under the same purchase order go to one new order for that work, which takes both items; the new
+    ''' orders' items are matched by company and work, so a second order would take both items again.
+    ''' </summary>
+    <Fact>
+    Public Sub QuantidadeDescartadaDeDoisPedidosDaObraVaiParaUmSoPedidoNovo()
+        _banco.Executar("INSERT INTO Pedidos (Empresa_ped, Obra_ped, Cod_ped, Tipo_ped, CasaDecQtde_Ped, CasaDecPreco_Ped) VALUES (32742, 'R7630', 76301, 0, 2, 2), (32742, 'R7630', 76302, 0, 2, 2)")
+        _banco.Executar("INSERT INTO ItensCot_temp (Empresa_temp, Obra_temp, NumPedido_temp, Insumo_temp, ItemPed_Temp, Cotacao_temp, Excluido_temp, Estagio_temp, Qtde_temp, QtdeCot_temp) VALUES " &
+                        "(32742, 'R7630', 76301, 'I7630', 1, 7630, 0, 3, 10.0, 10.0), (32742, 'R7630', 76302, 'I7630', 1, 7630, 0, 3, 10.0, 10.0)")
+        _banco.Executar("INSERT INTO ItensSimuladosConf (Empresa_Simc, Obra_Simc, Cotacao_simc, CodIns_Simc, CodForn_Simc, NumSimu_Simc, Condicao_Simc, QtdeSimu_Simc, Aprovado_Simc) VALUES (32742, 'R7630', 7630, 'I7630', 7630, 1, 1, 20.0, 2)")
+        _banco.Executar("INSERT INTO OrdemCompra (Empresa_Ocp, Obra_Ocp, NumeroOC_Ocp, NumCot_Ocp, CodForn_Ocp, Origem_Ocp) VALUES (32742, 'R7630', 7631, 7630, 7630, 0)")
+
+        Dim compras = New Talledex.UAU.Comp.GerItensSimuladosConf().MontarDadosReaproveitamentoQtdeDescartada(32742, "R7630", 7630, 7631)
+
+        Assert.Equal(2, compras.listItensPedidos.Count)
+        Assert.Equal({"32742 R7630"}, compras.listPedidos.Select(Function(p) $"{p.Empresa_ped} {p.Obra_ped}"))
+    End Sub
 End Class
