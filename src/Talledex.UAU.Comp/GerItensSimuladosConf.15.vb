@@ -72,9 +72,9 @@ Partial Public Class GerItensSimuladosConf
                 End If
 
                 _ListQtdeItemPedidoDeServicoDescartadoReaprov = New List(Of ItensCotServ_tempInfo)
-                ' This uses the same filter as the snapshot above, read after that removal, so it
-                ' holds only the items the removal left for this key.
-                _ListQtdeItemPedidoDeServicoDescartadoReaprov.AddRange((From list In _ListQtdeItemPedidoDeServicoReaprovNaoCotadoDescartado Where list.Empresa_ServTemp = itens.Empresa_ServTemp And list.Obra_ServTemp = itens.Obra_ServTemp And list.NumPedido_ServTemp = itens.NumPedido_ServTemp And list.Cotacao_ServTemp = itens.Cotacao_ServTemp And list.QuemAlt_ServTemp = itens.QuemAlt_ServTemp).Select(Function(list) list))
+                ' This uses the same filter as the snapshot above and reads that snapshot, as the
+                ' removal above has already taken its items from the source list.
+                _ListQtdeItemPedidoDeServicoDescartadoReaprov.AddRange((From list In _ListQtdeItemPedidoDeServicoReaprov Where list.Empresa_ServTemp = itens.Empresa_ServTemp And list.Obra_ServTemp = itens.Obra_ServTemp And list.NumPedido_ServTemp = itens.NumPedido_ServTemp And list.Cotacao_ServTemp = itens.Cotacao_ServTemp And list.QuemAlt_ServTemp = itens.QuemAlt_ServTemp).Select(Function(list) list))
                 If _ListQtdeItemPedidoDeServicoDescartadoReaprov.Count > 0 Then
                     result = ReaproveitarQuantidadePedidoDeServicoDescartada(itens.Empresa_ServTemp, itens.Obra_ServTemp, itens.Cotacao_ServTemp, itens.NumAditivo_ServTemp, itens.QuemAlt_ServTemp, itens.NumPedido_ServTemp)
                     _ListQtdeItemPedidoDeServicoReaprovNaoCotadoDescartado.RemoveAll(Function(x) _ListQtdeItemPedidoDeServicoDescartadoReaprov.Any(Function(y) y.Empresa_ServTemp = x.Empresa_ServTemp And y.Obra_ServTemp = x.Obra_ServTemp And y.NumPedido_ServTemp = x.NumPedido_ServTemp And y.Cotacao_ServTemp = x.Cotacao_ServTemp And y.NumAditivo_ServTemp = x.NumAditivo_ServTemp))

@@ -174,4 +174,21 @@ Public Class ComprasTests
         Assert.Equal(2, compras.listItensPedidos.Count)
         Assert.Equal({"32742 R7630"}, compras.listPedidos.Select(Function(p) $"{p.Empresa_ped} {p.Obra_ped}"))
     End Sub
+
+    ''' <summary>
+    ''' GerItensSimuladosConf.ReaproveitarQuantidadePedidoDeServicoDescartadaENaoCotada: a service order item of the
+    ''' discarded list goes through the reuse of the not-quoted quantity and then through the reuse of the discarded
+    ''' quantity, whose answer (here, that the quotation has no item left to reuse) is in the message.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeServicoDescartadoPassaTambemPeloReaproveitamentoDaQuantidadeDescartada()
+        Dim conf As New Talledex.UAU.Comp.GerItensSimuladosConf()
+        conf.AddListQtdeItemPedidoDeServicoReaprovNaoCotadoDescartado(New Talledex.UAU.Repositorio.ItensCotServ_tempInfo With {
+            .Empresa_ServTemp = 32743, .Obra_ServTemp = "R7640", .NumPedido_ServTemp = 76401, .Serv_ServTemp = "S7640", .Cotacao_ServTemp = 7640,
+            .NumAditivo_ServTemp = 0, .QuemAlt_ServTemp = "ANA", .Qtde_ServTemp = 5})
+
+        Dim resultado = conf.ReaproveitarQuantidadePedidoDeServicoDescartadaENaoCotada()
+
+        Assert.Contains("Não existe itens de pedido para reaproveitamento da compra:", resultado.Mensagem)
+    End Sub
 End Class
