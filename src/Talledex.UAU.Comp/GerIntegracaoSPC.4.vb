@@ -292,11 +292,18 @@ Partial Public Class GerIntegracaoSPC
                             LengthRetorno = 8192
 
                             TCPclient.ReceiveBufferSize = LengthRetorno
-                            ' A single Read fills at most 8192 of the 10025 bytes, and the whole
+                            ' The reply may come in several segments, so the reads go on until the
+                            ' return code and its 79-character message are in, or the bureau closes
+                            ' the connection. They fill at most 8192 of the 10025 bytes, and the whole
                             ' array is decoded below, including the untouched zero bytes. So after
                             ' a successful read the text is never empty, and the offsets at
                             ' inicioRetorno always fall inside it.
-                            stream.Read(bytes, 0, LengthRetorno)
+                            Dim lidos As Integer = 0
+                            Dim lido As Integer
+                            Do
+                                lido = stream.Read(bytes, lidos, LengthRetorno - lidos)
+                                lidos += lido
+                            Loop While lido > 0 AndAlso lidos < inicioRetorno + 81
 
                             sbDadosRetorno.Clear()
                             sbDadosRetorno.Append(Encoding.Default.GetString(bytes))

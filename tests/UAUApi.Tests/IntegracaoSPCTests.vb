@@ -187,6 +187,47 @@ Public Class IntegracaoSPCTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' An installment whose inclusion the bureau accepts (return code 00) is included when the answer comes in two parts,
+    ''' the return code and its message in the second: its SPC record is kept, active.
+    ''' </summary>
+    <Fact>
+    Public Sub RemessaSPCIncluiParcelaComRespostaEmDuasPartes()
+        Dim servidor As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        servidor.Start()
+        Dim bureau = Task.Run(Sub()
+                                  Using conexao = servidor.AcceptTcpClient()
+                                      Dim fluxo = conexao.GetStream()
+                                      Dim registro(913) As Byte
+                                      Dim lidos = 0
+                                      While lidos < registro.Length
+                                          lidos += fluxo.Read(registro, lidos, registro.Length - lidos)
+                                      End While
+                                      Dim texto = Text.Encoding.Default.GetString(registro)
+                                      Dim resposta = Text.Encoding.Default.GetBytes(texto.Substring(0, 498) & "00" & "INCLUSAO EFETUADA".PadRight(79) & texto.Substring(579))
+                                      fluxo.Write(resposta, 0, 300)
+                                      fluxo.Flush()
+                                      Threading.Thread.Sleep(500)
+                                      fluxo.Write(resposta, 300, resposta.Length - 300)
+                                      While fluxo.Read(registro, 0, registro.Length) > 0
+                                      End While
+                                  End Using
+                              End Sub)
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (23120, 'SPC 23120')")
+        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (23120, 'SPCBoaVista', 1)")
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES (23120, '23120', '{{""IdEmpresa"":23120,""Ip"":""127.0.0.1"",""Porta"":""{CType(servidor.LocalEndpoint, Net.IPEndPoint).Port}"",""Sistema"":0}}', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, Dtnasc_pes) VALUES (23120, 'Titular 23120', 0, '23120000167', '1980-05-20')")
+        api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, NumEnd_pend, Bairro_pend, Cidade_pend, UF_pend, CEP_pend) VALUES (23120, 0, 'Rua 23120', '10', 'Centro', 'Goiania', 'GO', '74000000')")
+
+        Dim retorno = api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""numerosolicitantesp_c"":""S231"",""codigoacessosp_c"":231,""senhasp_c"":""s231"",""listaparcelastitular_selecionadas"":[" &
+            "{""Empresa"":23120,""Obra"":""S2312"",""NumVen"":23120,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1234.5,""CodPes"":23120,""DataVenc"":""2024-01-10""}]}")
+        bureau.Wait(10000)
+        servidor.Stop()
+
+        Assert.Contains("INCLUSAO EFETUADA", retorno)
+        Assert.Equal("0", CStr(api.Executar("SELECT Status_spc FROM SPCSerasa WHERE Empresa_spc = 23120 AND NumVen_spc = 23120")))
+    End Sub
+
     Private Function Linhas(rota As String, json As String) As IEnumerable(Of JToken)
         Return CType(JArray.Parse(api.Postar("IntegracaoSPC/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
     End Function
