@@ -23,7 +23,7 @@ Partial Public Class GerManutencaoPat
         Try
 
             With repPatr
-                .Joins.Add("ItensPatLoc", JoinParameter.enumJoinType.INNER)
+                .Joins.Add("ItensPatLoc", JoinParameter.enumJoinType.LEFT)
                 .Joins("ItensPatLoc").Num_Pat.JoinColumn = "NumPat_ItensLoc"
                 .Joins.Add("InsumosGeral", JoinParameter.enumJoinType.LEFT)
                 .Joins("InsumosGeral").CodIns_Pat.JoinColumn = "Cod_ins"

@@ -142,8 +142,8 @@ Public Class ManutencaoPatrimonioTests
     End Sub
 
     ''' <summary>
-    ''' The assets of a work free (1) or rented (2) that have a location row (status 0 to 2 or none), by a complement pattern;
-    ''' a rented one comes with its highest such location, a free one with none.
+    ''' The assets of a work free (1) or rented (2) with a location row of status 0 to 2 or none, or with no location row at
+    ''' all (one never rented), by a complement pattern; a rented one comes with its highest such location, a free one with none.
     ''' </summary>
     <Fact>
     Public Sub PatrimoniosParaManutencaoComALocacao()
@@ -153,7 +153,7 @@ Public Class ManutencaoPatrimonioTests
                      "(5, 22110, 22110, 'M2211', 1), (7, 22110, 22110, 'M2211', 0), (8, 22110, 22110, 'M2211', 3), (9, 22110, 22111, 'M2211', NULL), (3, 22110, 22112, 'M2211', 1), (4, 22110, 22114, 'M2211', 1)")
 
         Dim linhas = JArray.Parse(api.Postar("ManutencaoPatrimonio/ConsultaPatrimonioManutencao", "{""codigo_empresa"":22110,""codigo_obra"":""M2211"",""descricao_patrimonio"":""Grua%""}"))(0).First.First.Skip(1)
-        Assert.Equal({"A1 7", "A2 null"}, linhas.Select(Function(l) $"{l("CodPat_Pat")} {l("Locacao")}").OrderBy(Function(c) c))
+        Assert.Equal({"A1 7", "A2 null", "A4 null"}, linhas.Select(Function(l) $"{l("CodPat_Pat")} {l("Locacao")}").OrderBy(Function(c) c))
     End Sub
 
     ''' <summary>An item of a maintenance with a service linked to it, or in a purchase order, can't be deleted, and the answer says so; one with nothing linked can.</summary>
