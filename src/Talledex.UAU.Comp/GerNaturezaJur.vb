@@ -88,11 +88,13 @@ Public Class GerNaturezaJur
       If rsNatJur.DefaultView.EOF Then
         InserirNaturezaJur(infoNatJur)
       Else
-        ' Because infoNatJur is ByRef, the caller's record keeps the stored Anexos_njr after
-        ' this call. The update therefore preserves attachments already saved for the code
-        ' instead of overwriting them with the caller's value.
+        ' The update preserves attachments already saved for the code instead of overwriting
+        ' them with the caller's value. The caller's value is put back afterwards, so a record
+        ' reused for the next code does not take these attachments into that code's insert.
+        Dim anexosInformados As Object = infoNatJur.GetValueColumn(infoNatJur.ColumnNames.Anexos_njr)
         infoNatJur.Anexos_njr = rsNatJur.Anexos_njr
         AlterarNaturezaJur(infoNatJur)
+        infoNatJur.SetValueColumn(infoNatJur.ColumnNames.Anexos_njr, anexosInformados)
       End If
       Res.Sucesso = True
       Return Res
@@ -121,7 +123,7 @@ Public Class GerNaturezaJur
         ' VB treats Nothing as equal to "", so a missing user also falls back to SUPORTE.
         If usuario = "" Then .UsrCad_njr = "SUPORTE"
         ' Starts null, so a new code is inserted without attachments. GravandoNaturezaJur
-        ' replaces this field when the code already exists.
+        ' keeps the stored attachments of a code that already exists and leaves this field null.
         .SetColumnNull(.ColumnNames.Anexos_njr)
       End With
 

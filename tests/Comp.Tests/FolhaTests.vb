@@ -186,4 +186,19 @@ Public Class FolhaTests
             Assert.True(ger.VerificarExistenciaPlanoSaudeFerNoCalculo(info))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' GerNaturezaJur.AtualizaNaturezaJurEsocial (no route of the API reaches it) with the first eSocial code already
+    ''' stored with attachments: that code keeps them, and the next code, new, is inserted without attachments.
+    ''' </summary>
+    <Fact>
+    Public Sub NaturezaJuridicaNovaDoESocialEntraSemOsAnexosDaAnterior()
+        _banco.Executar("INSERT INTO NaturezaJur (Codigo_njr, Descricao_njr, UsrCad_njr, Anexos_njr) VALUES ('1015', 'Antiga', 'ANA', 1)")
+
+        Using naturezas As New Talledex.UAU.Comp.GerNaturezaJur
+            Assert.True(naturezas.AtualizaNaturezaJurEsocial("ANA").Sucesso)
+        End Using
+
+        Assert.Equal("1 -", _banco.Consultar("SELECT CAST(Anexos_njr AS VARCHAR) + ' ' + ISNULL((SELECT CAST(Anexos_njr AS VARCHAR) FROM NaturezaJur WHERE Codigo_njr = '1023'), '-') FROM NaturezaJur WHERE Codigo_njr = '1015'"))
+    End Sub
 End Class
