@@ -364,8 +364,8 @@ Partial Public Class GerObras
             ' tell that the project has no curve.
             If Not (reg.Fields("dataIni").Value Is DBNull.Value And reg.Fields("dataFim").Value Is DBNull.Value) Then
 
-                dataIni = Date.ParseExact(CStr(reg.Fields("dataIni").Value), "mm/dd/yyyy", Nothing)
-                dataFim = Date.ParseExact(CStr(reg.Fields("dataFim").Value), "mm/dd/yyyy", Nothing)
+                dataIni = CDate(reg.Fields("dataIni").Value)
+                dataFim = CDate(reg.Fields("dataFim").Value)
 
                 If dataIniAtual > dataIni Then
                     ' Both tables are trimmed in one batch with the same cutoff month, so the

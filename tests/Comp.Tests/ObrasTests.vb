@@ -375,4 +375,18 @@ Public Class ObrasTests
         End Using
         Assert.Equal({"D'AGUA"}, cronograma.Rows.Cast(Of DataRow)().Select(Function(r) r("Serv_plm").ToString()))
     End Sub
+
+    ''' <summary>
+    ''' 004 GerObras.AjustaCurvaObra (no route of the API reaches it) with a period that now ends in February: the curve's
+    ''' March goes from the curve and its history, and January and February stay.
+    ''' </summary>
+    <Fact>
+    Public Sub CurvaDaObraComFimAntecipadoPerdeOsMesesDepoisDoFim()
+        _banco.Executar("INSERT INTO CurvaObraPercentual (Empresa_cop, Obra_cop, Mes_cop, Percent_cop) VALUES (31240, 'CV312', '2024-01-01', 30), (31240, 'CV312', '2024-02-01', 30), (31240, 'CV312', '2024-03-01', 40)")
+        _banco.Executar("INSERT INTO CurvaObraPercentualHist (Empresa_coph, Obra_coph, Mes_coph, Percent_coph) VALUES (31240, 'CV312', '2024-01-01', 30), (31240, 'CV312', '2024-03-01', 40)")
+
+        Call New Talledex.UAU.Comp.GerObras().AjustaCurvaObra(31240, "CV312", #2024-01-01#, #2024-02-01#)
+
+        Assert.Equal("2 1", _banco.Consultar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM CurvaObraPercentualHist WHERE Empresa_coph = 31240) AS VARCHAR) FROM CurvaObraPercentual WHERE Empresa_cop = 31240"))
+    End Sub
 End Class
