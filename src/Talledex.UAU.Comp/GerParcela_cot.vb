@@ -13,9 +13,8 @@ Imports System.Runtime.InteropServices
 Public Class GerParcela_cot
 
     ''' <summary>
-    ''' This list lives as long as the instance and RetornarDadosParcelaAGerar only adds to it, so a
-    ''' second call on the same instance also returns the rows of earlier calls, including other
-    ''' deliveries.
+    ''' This list lives as long as the instance. RetornarDadosParcelaAGerar empties it first, so each
+    ''' call returns only the rows of its own delivery.
     ''' </summary>
     Private _dadosProcessoAGerarPorEntregaEParcela As New List(Of DadosProcessoAGerarPorEntregaEParcela)
 
@@ -366,6 +365,7 @@ Public Class GerParcela_cot
         Dim instParcCotConf As New ParcCotConf
         Dim instgerSimula As New GerSimulacao
         Try
+            _dadosProcessoAGerarPorEntregaEParcela.Clear()
             ' parcelasOrigem is late-bound. It must be a two-dimensional array-like object with a
             ' zero-based first dimension and at least 53 columns.
             For itemPrcela As Integer = 0 To parcelasOrigem.UpperBound(1)

@@ -191,4 +191,30 @@ Public Class ComprasTests
 
         Assert.Contains("Não existe itens de pedido para reaproveitamento da compra:", resultado.Mensagem)
     End Sub
+
+    ''' <summary>
+    ''' GerParcela_cot.RetornarDadosParcelaAGerar (no route of the API reaches it) called for delivery 1 and then for
+    ''' delivery 2 on the same instance: the second call returns only delivery 2's instalment.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasAGerarDaSegundaEntregaSemAsDaChamadaAnterior()
+        Dim parcelas As New Talledex.UAU.Comp.XArrayNet
+        parcelas.ReDim(0, 1, 0, 52)
+        For linha = 0 To 1
+            parcelas(linha, 1) = 31241
+            parcelas(linha, 2) = "P3124"
+            parcelas(linha, 4) = 100 * (linha + 1)
+            parcelas(linha, 5) = #2024-05-10#
+            parcelas(linha, 49) = linha + 1
+            parcelas(linha, 50) = 1
+            parcelas(linha, 51) = 0
+            parcelas(linha, 52) = "Não"
+        Next
+        Dim cotacao As New Talledex.UAU.Comp.GerParcela_cot
+        cotacao.RetornarDadosParcelaAGerar(parcelas, 1)
+
+        Dim segunda = cotacao.RetornarDadosParcelaAGerar(parcelas, 2)
+
+        Assert.Equal({"2 200"}, segunda.Select(Function(p) $"{p.entrega} {p.valorParcela}"))
+    End Sub
 End Class
