@@ -69,6 +69,8 @@ Partial Public Class GerPedidos
                                                      Where Sis.InsumoSi = conjuntoItemPedido.InsumoSi AndAlso
                                                          Sis.MesSi = conjuntoItemPedido.MesSi AndAlso
                                                          Sis.InsumoItemPedido = conjuntoItemPedido.InsumoItemPedido AndAlso
+                                                         Sis.ServicoSi = conjuntoItemPedido.ServicoSi AndAlso
+                                                         Sis.ItemSi = conjuntoItemPedido.ItemSi AndAlso
                                                          Sis.ContratoSi = conjuntoItemPedido.ContratoSi AndAlso
                                                          Sis.ProdutoSi = conjuntoItemPedido.ProdutoSi
                                                      Select Sis

@@ -217,4 +217,21 @@ Public Class ComprasTests
 
         Assert.Equal({"2 200"}, segunda.Select(Function(p) $"{p.entrega} {p.valorParcela}"))
     End Sub
+
+    ''' <summary>
+    ''' GerPedidos.CalcularQuantidadeSiNecessariaTotalPedidos (the plan check of an order's items behind the route
+    ''' PedidoCompra/ValidarPlanejamentoDisponivelQuantidade): two links of an order item to one supply and month in two
+    ''' services, 2 and 6, are two groups, and each gets its own service's total and the whole share, 100.
+    ''' </summary>
+    <Fact>
+    Public Sub VinculosDeServicosDiferentesFicamComOTotalDoProprioServico()
+        Dim vinculo = Function(servico As String, quantidade As Decimal) New Talledex.UAU.Comp.SiPendente.VinculoSiPedido With {
+            .MesSi = #2024-05-01#, .InsumoSi = "I3125", .ServicoSi = servico, .ItemSi = "01", .ProdutoSi = 1, .ContratoSi = 1,
+            .InsumoItemPedido = "I3125", .QuantidadeSiNecessariaItemPedido = quantidade}
+        Dim vinculos As New List(Of Talledex.UAU.Comp.SiPendente.VinculoSiPedido) From {vinculo("S1", 2), vinculo("S2", 6)}
+
+        Call New Talledex.UAU.Comp.GerPedidos().CalcularQuantidadeSiNecessariaTotalPedidos(31250, "P3125", vinculos, False)
+
+        Assert.Equal({"S1 2 100", "S2 6 100"}, vinculos.Select(Function(v) $"{v.ServicoSi} {v.QuantidadeSiNecessariaTotalPedidos:0} {v.PercentualQuantidadeSiNecessariaItemPedido:0}"))
+    End Sub
 End Class
