@@ -513,16 +513,24 @@ Partial Public Class GerPessoas
                 pessoasDoc = ConsultaPessoaDocPorTipoDocumento(pessoaDocInfo.CodPes_Doc, pessoaDocInfo.Tipo_Doc)
                 If pessoasDoc.RowCount = 0 Then
                     If validaInfo Then
-                        If gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, ProgramasPermUAU.GECLI, EnumPermissaoUAU.Inclusao).TemPermissao Then
+                        objValidade = gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, ProgramasPermUAU.GECLI, EnumPermissaoUAU.Inclusao)
+                        If objValidade.TemPermissao Then
                             InserirPessoasDoc(pessoaDocInfo)
+                        Else
+                            resultado.Sucesso = False
+                            resultado.Mensagem = objValidade.MensValidacao
                         End If
                     Else
                         InserirPessoasDoc(pessoaDocInfo)
                     End If
                 ElseIf pessoasDoc.RowCount > 0 Then
                     If validaInfo Then
-                        If gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, ProgramasPermUAU.GECLI, EnumPermissaoUAU.Alteracao).TemPermissao Then
+                        objValidade = gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, ProgramasPermUAU.GECLI, EnumPermissaoUAU.Alteracao)
+                        If objValidade.TemPermissao Then
                             AlterarPessoasDoc(pessoaDocInfo)
+                        Else
+                            resultado.Sucesso = False
+                            resultado.Mensagem = objValidade.MensValidacao
                         End If
                     Else
                         AlterarPessoasDoc(pessoaDocInfo)

@@ -83,4 +83,17 @@ Public Class PessoasTests
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A personal document saved with validation (004 GerPessoas.GravarPessoasDoc, as the person import saves the identity
+    ''' card) by a user without the right to include in the clients' register is refused, and not written.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoDeUsuarioSemPermissaoDeInclusaoRecusado()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (55250, 'Com documento', 0)")
+        Dim documento As New Talledex.UAU.Repositorio.PessoasDocInfo()
+        documento.CodPes_Doc = 55250 : documento.Tipo_Doc = 1 : documento.Registro_Doc = "5525001"
+        Assert.False(New Talledex.UAU.Comp.GerPessoas().GravarPessoasDoc(documento, "SEMDOC55").Sucesso)
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM PessoasDoc WHERE CodPes_Doc = 55250")))
+    End Sub
 End Class
