@@ -376,9 +376,10 @@ Partial Public Class GerPersonalizacoes
             udt.Query.AddResultColumn(Repositorio.UnidadeDetalhe.ColumnNames.TipoUnidMultipropriedade_udt)
             udt.Query.AddResultColumn(Repositorio.UnidadeDetalhe.ColumnNames.NumUnidFisica_udt)
 
-            ' The join uses company, product and personalization. The company, obra and
-            ' product filters below are applied to the UnidadePer side.
-            udt.Joins.Add(Repositorio.UnidadePer.ClassName, DAL.JoinParameter.enumJoinType.Inner)
+            ' The join uses company, product and personalization, and keeps the units that have
+            ' no detail row yet (their detail columns null). The company, obra and product
+            ' filters below are applied to the UnidadePer side.
+            udt.Joins.Add(Repositorio.UnidadePer.ClassName, DAL.JoinParameter.enumJoinType.Right)
             udt.Joins(Repositorio.UnidadePer.ClassName).Empresa_udt.JoinColumn = Repositorio.UnidadePer.ColumnNames.Empresa_unid
             udt.Joins(Repositorio.UnidadePer.ClassName).Prod_udt.JoinColumn = Repositorio.UnidadePer.ColumnNames.Prod_unid
             udt.Joins(Repositorio.UnidadePer.ClassName).NumPer_udt.JoinColumn = Repositorio.UnidadePer.ColumnNames.NumPer_unid

@@ -375,4 +375,18 @@ Public Class VendasTests
         End Try
         Assert.Equal(#3/1/2026#, CDate(_banco.Consultar("SELECT DataMnt_vhist FROM VendaHist WHERE Empresa_vhist = 3113 AND Num_vhist = 2")))
     End Sub
+
+    ''' <summary>
+    ''' The import of a product's property details (004 GerPersonalizacoes.GravarRegistrosImportadosDetalheImovel) writes
+    ''' the detail of a unit of the work that has none yet, its complement taken from the unit's chosen field.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoDeDetalheDoImovelGravaODetalheDaUnidadeQueNaoTem()
+        _banco.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Identificador_unid, Vendido_unid) VALUES (3126, 'DI78', 7801, 1, 'AP-101', 0)")
+        Dim detalhe As New Talledex.UAU.Repositorio.UnidadeDetalheInfo()
+        detalhe.TipoContrato_udt = 0 : detalhe.DataCad_udt = #1/5/2026# : detalhe.UsrCad_udt = "TESTES"
+        Dim resultado = New Talledex.UAU.Comp.GerPersonalizacoes().GravarRegistrosImportadosDetalheImovel(3126, "DI78", 7801, detalhe, False, "Identificador_unid", False, False, "TESTES")
+        Assert.True(resultado.Sucesso, resultado.Mensagem)
+        Assert.Equal("AP-101", CStr(_banco.Consultar("SELECT ComplEnd_udt FROM UnidadeDetalhe WHERE Empresa_udt = 3126 AND Prod_udt = 7801 AND NumPer_udt = 1")))
+    End Sub
 End Class
