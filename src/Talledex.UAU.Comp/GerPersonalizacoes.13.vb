@@ -317,7 +317,7 @@ Partial Public Class GerPersonalizacoes
                                     phrase(26) = "O valor informada para responsável para as seguintes personalizações é inválido, só são aceitos os valores 0(Empreendedor/Locador), 1(Comprador/Locatário) ou 2(Empresa):" & vbCrLf
                                 End If
                                 phrase(26) = phrase(26) & "Empresa: " & Empresa & " Produto: " & Produto & " Personalização: " & rsContaTributos.Fields("NumPerUnid_ct").Value & vbCrLf
-                            ElseIf rsContaTributos.Fields("Responsavel").Value > 1 And rsContaTributos.Fields("Responsavel").Value = 1 Then
+                            ElseIf Trim(rsContaTributos.Fields("RespFixo_ct").Value & "") = "1" And rsContaTributos.Fields("Responsavel").Value = 1 Then
                                 If phrase(27) = "" Then
                                     phrase(27) = "O valor informada para responsável para as seguintes personalizações é inválido, só são aceitos os valores 0(Empreendedor/Locador) ou 2(Empresa) quanto o empreendedor responsável pelo pagamento for igual 1:" & vbCrLf
                                 End If

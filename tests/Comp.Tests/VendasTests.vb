@@ -389,4 +389,23 @@ Public Class VendasTests
         Assert.True(resultado.Sucesso, resultado.Mensagem)
         Assert.Equal("AP-101", CStr(_banco.Consultar("SELECT ComplEnd_udt FROM UnidadeDetalhe WHERE Empresa_udt = 3126 AND Prod_udt = 7801 AND NumPer_udt = 1")))
     End Sub
+
+    ''' <summary>
+    ''' The accounts and taxes of an imported property detail (004 GerPersonalizacoes.ValidarDadosImpotContaTributo, as
+    ''' ImportacaoDetalheImovel checks its sheet "Contas"): with the developer responsible for the payment (1), the buyer (1)
+    ''' is refused as the one responsible.
+    ''' </summary>
+    <Fact>
+    Public Sub ContaTributoComEmpreendedorPagandoRecusaOCompradorComoResponsavel()
+        _banco.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Vendido_unid) VALUES (3127, 'CT76', 7601, 1, 0)")
+        _banco.Executar("INSERT INTO UnidadeDetalhe (Empresa_udt, Prod_udt, NumPer_udt) VALUES (3127, 7601, 1)")
+        _banco.Executar("INSERT INTO TipoContaTributo (Tipo_tct, Descr_tct) VALUES (76, 'IPTU')")
+        Dim contas As UAUADODB.Recordset = New Talledex.UAU.Repositorio.ContaTributo().ExecuteSql("SELECT CAST(1 AS INT) AS NumPerUnid_ct, CAST(76 AS TINYINT) AS Tipo_ct, 'IPTU' AS Descr_ct, '123' AS Inscricao_ct, NULL AS Titular, " &
+                    "NULL AS EmpresaBanco_ct, NULL AS NumeroBanco_ct, NULL AS ContaBanco_ct, CAST(0 AS TINYINT) AS Apresentar_ct, CAST(1 AS TINYINT) AS RespFixo_ct, " &
+                    "'2026' AS AnoExercicio, CAST(1 AS TINYINT) AS Responsavel, 1 AS TotalParcelas, CAST('2026-03-10' AS DATETIME) AS Vencimento, 100.0 AS Valor, " &
+                    "CAST(0 AS BIT) AS GerarProcesso, CAST(0 AS TINYINT) AS Pagador, 0 AS Situacao")
+        Dim resultado = New Talledex.UAU.Comp.GerPersonalizacoes().ValidarDadosImpotContaTributo(contas, contas, 3127, 7601)
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("quanto o empreendedor responsável pelo pagamento for igual 1", resultado.Mensagem)
+    End Sub
 End Class
