@@ -352,13 +352,13 @@ Partial Public Class GerProcessoPagamento
                 objInfoParcelas = repProcesso.ConsultarParcProcPorProcessos(empresa, obra, processo).GetToList(Of Parc_ProcInfo)()
             Else
                 objInfoParcelas = repProcesso.ConsultarParcProcPorChave(empresa, obra, processo, parc).GetToList(Of Parc_ProcInfo)()
-                ' A missing instalment is reported as a paid account and returns success without
-                ' changing anything.
-                If objInfoParcelas.Count = 0 Then
-                    retorno.Mensagem = "O processo selecionado é uma conta paga. Não atualiza código de barras."
-                    retorno.Sucesso = True
-                    Return retorno
-                End If
+            End If
+            ' A missing instalment, or a process with none, is reported as a paid account and
+            ' returns success without changing anything.
+            If objInfoParcelas.Count = 0 Then
+                retorno.Mensagem = "O processo selecionado é uma conta paga. Não atualiza código de barras."
+                retorno.Sucesso = True
+                Return retorno
             End If
 
             ' A single instalment whose confirmation contains "DVQ" blocks the update for all of

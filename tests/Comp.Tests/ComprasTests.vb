@@ -234,4 +234,16 @@ Public Class ComprasTests
 
         Assert.Equal({"S1 2 100", "S2 6 100"}, vinculos.Select(Function(v) $"{v.ServicoSi} {v.QuantidadeSiNecessariaTotalPedidos:0} {v.PercentualQuantidadeSiNecessariaItemPedido:0}"))
     End Sub
+
+    ''' <summary>
+    ''' GerProcessoPagamento.AtualizarCodigoBarrasNoProcessoPgto for all instalments (the barcode update behind the route
+    ''' AcompanharEntrega/AcompanharPreEntrega) of a process with no open instalment, a paid account, reports it and succeeds.
+    ''' </summary>
+    <Fact>
+    Public Sub CodigoDeBarrasDeProcessoSemParcelaEmAbertoEContaPaga()
+        Dim resultado = New Talledex.UAU.Comp.GerProcessoPagamento().AtualizarCodigoBarrasNoProcessoPgto(12682, "12682", 1, "34191790010104351004791020150008291070026000")
+
+        Assert.True(resultado.Sucesso)
+        Assert.Equal("O processo selecionado é uma conta paga. Não atualiza código de barras.", resultado.Mensagem)
+    End Sub
 End Class
