@@ -82,7 +82,7 @@ Partial Public Class GerProcessoPagamento
 
                             ' Each code is wrapped in semicolons so that only a whole code matches
                             ' the list, never part of a longer one.
-                            If ";01;06;07;03;05;08;10;".IndexOf(";" & ActR.Fields("TipoPagParc_Proc").Value.ToString & ";") > 0 Then
+                            If ";01;06;07;03;05;08;10;".IndexOf(";" & ActR.Fields("TipoPagParc_Proc").Value.ToString & ";") >= 0 Then
                                 ' The restriction key is "PESSOAS " followed by the person code.
                                 ' strMsg receives the reason when emission is blocked.
                                 If Not objgerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodPesNovoBeneficiario_proc").Value), 0, strMsg) Then

@@ -246,4 +246,24 @@ Public Class ComprasTests
         Assert.True(resultado.Sucesso)
         Assert.Equal("O processo selecionado é uma conta paga. Não atualiza código de barras.", resultado.Mensagem)
     End Sub
+
+    ''' <summary>
+    ''' GerProcessoPagamento.EmitirParcela (behind the route ProcessoPagamento/EmissaoPagamento) of a debit instalment of
+    ''' payment type 01 at bank 341 with a new beneficiary checks the beneficiary: a block on issuing payments linked to
+    ''' person 12684 refuses the emission, though the supplier has none.
+    ''' </summary>
+    <Fact>
+    Public Sub EmissaoParaNovoBeneficiarioComRestricaoERecusada()
+        _banco.Executar("INSERT INTO OcorrenciaRestricao (Num_ocr, Descr_ocr, AtInat_ocr) SELECT 9, 'Bloqueia emissao', 0 WHERE NOT EXISTS (SELECT 1 FROM OcorrenciaRestricao WHERE Num_ocr = 9)")
+        _banco.Executar("INSERT INTO Ocorrencia (Num_oco, Descr_oco, AtInat_oco) VALUES (12683, 'Divida 12683', 0)")
+        _banco.Executar("INSERT INTO OcorrenciaRestVinc (NumOco_orv, NumOcr_orv) VALUES (12683, 9)")
+        _banco.Executar("INSERT INTO OcorrenciaVinculo (Num_ocv, NumDoc_ocv, Status_ocv, NumOco_ocv) VALUES (1, 'PESSOAS 12684', 0, 12683)")
+        _banco.Executar("INSERT INTO Dados_Proc (Empresa_proc, Num_Proc, Obra_Proc, CodForn_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (12683, 1, '12683', 12683, 1, 0)")
+        _banco.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ConfEmissao_Proc, TipoChq_Proc, BanContParc_Proc, Conta_Proc, TipopagParc_proc, CodPesNovoBeneficiario_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, DtPagParc_Proc) " &
+                        "VALUES (12683, '12683', 1, 1, 1, 1, 'Débito C/C', 341, '1268', '01', 12684, 100, 0, 0, '2024-06-10')")
+
+        Dim resposta = New Talledex.UAU.Comp.GerProcessoPagamento().EmitirParcela(12683, "12683", 1, 1, "ANA", "", New Talledex.UAU.Repositorio.BancoContaUsuarios())
+
+        Assert.Contains("Vinculo do registro: PESSOAS 12684", resposta)
+    End Sub
 End Class
