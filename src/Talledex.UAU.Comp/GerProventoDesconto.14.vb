@@ -347,14 +347,18 @@ Partial Public Class GerProventoDesconto
                     .AppendLine("   FROM ProvDescEmp ")
                     .AppendLine("   WHERE   Tipo_PDEmp IN ('I', 'T') AND Fixo_PDEmp = 0  ")
                     .AppendLine(String.Format("          AND CodProvDesc_PDEmp = {0}", rubrica))
+                    .AppendLine("          AND CodEmp_PDEmp = @Empresa")
                 Else
                     .AppendLine("   SELECT CodProvDesc_PDFunc")
                     .AppendLine("   FROM ProvDescFunc ")
                     .AppendLine("   WHERE   Tipo_PDFunc IN ('I', 'T') AND Fixo_PDFunc = 0  ")
                     .AppendLine(String.Format("          AND CodProvDesc_PDFunc = {0}", rubrica))
+                    .AppendLine("          AND NumCapRH_PDFunc = @Funcionario")
                 End If
 
-                da.loadDefaultView(query.ToString)
+                da.LoadFromSql(query.ToString, New Collections.Specialized.ListDictionary From {
+                               {UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.Int), empresa},
+                               {UAUADODBUtil.CriaADODBAParameter("@Funcionario", SqlDbType.Int), funcionario}})
             End With
 
             ' The result is True when at least one row matched the rubric.

@@ -201,4 +201,18 @@ Public Class FolhaTests
 
         Assert.Equal("1 -", _banco.Consultar("SELECT CAST(Anexos_njr AS VARCHAR) + ' ' + ISNULL((SELECT CAST(Anexos_njr AS VARCHAR) FROM NaturezaJur WHERE Codigo_njr = '1023'), '-') FROM NaturezaJur WHERE Codigo_njr = '1015'"))
     End Sub
+
+    ''' <summary>
+    ''' GerProventoDesconto.SeEventoFixoEInformativoSistema for a company or an employee: the informative, not fixed
+    ''' rubric 12693 set for company 12693 and for employee 12693 counts for them alone, not for company or employee 12694.
+    ''' </summary>
+    <Fact>
+    Public Sub RubricaInformativaDaEmpresaOuDoFuncionarioSoContaParaEle()
+        _banco.Executar("INSERT INTO ProvDescEmp (CodProvDesc_PDEmp, CodEmp_PDEmp, Descricao_PDEmp, Tipo_PDEmp, Fixo_PDEmp) VALUES (12693, 12693, 'Rubrica 12693', 'I', 0)")
+        _banco.Executar("INSERT INTO ProvDescFunc (CodEmp_PDFunc, CodProvDesc_PDFunc, NumCapRH_PDFunc, Tipo_PDFunc, Fixo_PDFunc, AtInat_PDFunc) VALUES (12693, 12693, 12693, 'I', 0, 0)")
+        Dim ger As New Talledex.UAU.Comp.GerProventoDesconto()
+
+        Assert.Equal({True, False, True, False}, {ger.SeEventoFixoEInformativoSistema(12693, 12693, 0), ger.SeEventoFixoEInformativoSistema(12693, 12694, 0),
+                                                  ger.SeEventoFixoEInformativoSistema(12693, 12693, 12693), ger.SeEventoFixoEInformativoSistema(12693, 12693, 12694)})
+    End Sub
 End Class
