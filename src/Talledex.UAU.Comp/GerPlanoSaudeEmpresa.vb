@@ -716,14 +716,14 @@ Public Class GerPlanoSaudeEmpresa
 
             If infoPlanoSaude.IsColumnNull(infoPlanoSaude.ColumnNames.DataTermino_PlsEmp) Then
                 ' Without an end date, the record is checked as if it ended on the last day of its
-                ' start month. A start of 01/03 is tested as 01/03 to 31/03 in the plan-bound and
-                ' overlap checks, while the stored end date stays empty.
+                ' start month. A start of 01/03 is tested as 01/03 to 31/03 in the overlap check,
+                ' while the stored end date stays empty. The plan-bound check gets no end date.
                 terminoVigenciaEmpresa = RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, infoPlanoSaude.DataInicio_PlsEmp).Date
             Else
                 terminoVigenciaEmpresa = infoPlanoSaude.DataTermino_PlsEmp
             End If
 
-            resultadoExecAux = ValidaVigenciaEmpresaComPlanoSaude(infoPlanoSaude.Codpls_PlsEmp, infoPlanoSaude.DataInicio_PlsEmp, terminoVigenciaEmpresa)
+            resultadoExecAux = ValidaVigenciaEmpresaComPlanoSaude(infoPlanoSaude.Codpls_PlsEmp, infoPlanoSaude.DataInicio_PlsEmp, If(infoPlanoSaude.IsColumnNull(infoPlanoSaude.ColumnNames.DataTermino_PlsEmp), Nothing, terminoVigenciaEmpresa))
             If Not resultadoExecAux.Sucesso Then
                 resultadoExecucao.Sucesso = False
                 resultadoExecucao.AddMensagem(resultadoExecAux.Mensagem)

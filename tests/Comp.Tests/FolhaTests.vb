@@ -203,6 +203,24 @@ Public Class FolhaTests
     End Sub
 
     ''' <summary>
+    ''' GerPlanoSaudeEmpresa.GravarPlanoSaudeEmpresa: a company (payroll closed up to 12/2023) joined from 03/2024 with no
+    ''' end date to a plan that ends in 12/2024 is refused with the message asking for the company's end date, and nothing
+    ''' is written.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresaSemTerminoEmPlanoComTerminoERecusada()
+        _banco.Executar("INSERT INTO PlanoSaude (Cod_pls, Descricao_pls, DataInicio_pls, DataTermino_pls) VALUES (12681, 'Plano 12681', '2024-01-01', '2024-12-01')")
+        _banco.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (12681, '2023-12-01')")
+        Dim info As New Talledex.UAU.Repositorio.PlanoSaudeEmpresaInfo With {.Codpls_PlsEmp = 12681, .CodEmp_PlsEmp = 12681, .DataInicio_PlsEmp = #2024-03-01#}
+
+        Dim resultado = New Talledex.UAU.Comp.GerPlanoSaudeEmpresa().GravarPlanoSaudeEmpresa(info)
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("deve-se informar o término da vigência para a empresa", resultado.Mensagem)
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM PlanoSaudeEmpresa WHERE Codpls_PlsEmp = 12681")))
+    End Sub
+
+    ''' <summary>
     ''' GerProventoDesconto.SeEventoFixoEInformativoSistema for a company or an employee: the informative, not fixed
     ''' rubric 12693 set for company 12693 and for employee 12693 counts for them alone, not for company or employee 12694.
     ''' </summary>
