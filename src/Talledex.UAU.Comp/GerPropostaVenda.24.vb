@@ -66,11 +66,11 @@ Partial Public Class GerPropostaVenda
                             End While
                         End If
 
-                        If Not IsNothing(propModeloParc) Then
-                            propModeloParc.DefaultView.MoveFirst()
-                            While propModeloParc.DefaultView.EOF = False
+                        If Not IsNothing(propParamProposta) Then
+                            propParamProposta.DefaultView.MoveFirst()
+                            While propParamProposta.DefaultView.EOF = False
 
-                                categParcelas = gerModeloVenda.ConsultarCategoriaParcelas(propModeloParc.DefaultView.Fields("TipoPar_pmp").Value)
+                                categParcelas = gerModeloVenda.ConsultarCategoriaParcelas(propParamProposta.DefaultView.Fields("TipoPar_plp").Value)
                                 If categParcelas.DefaultView.EOF = False Then
 
                                     If (categParcelas.DefaultView.Fields("CategParc_par").Value & "") = String.Empty Then
@@ -92,7 +92,7 @@ Partial Public Class GerPropostaVenda
                                         End Select
                                     End If
                                 End If
-                                propModeloParc.MoveNext()
+                                propParamProposta.MoveNext()
                             End While
                         End If
                         propShopping.MoveNext()
