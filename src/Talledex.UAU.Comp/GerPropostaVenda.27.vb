@@ -39,7 +39,7 @@ Partial Public Class GerPropostaVenda
 
                 oPropItens.DefaultView.MoveFirst()
                 Do While Not oPropItens.DefaultView.EOF
-                    Dim iRegItens As New PropostaItensInfo
+                    Dim iRegItens As PropostaItensInfo = oPropItens.GetInfoData
 
                     If oPropVendaInfo.Status_pven = 2 Then
 
