@@ -34,6 +34,7 @@ Partial Public Class GerPropostaVenda
             itensComissao.GroupBy(Function(c) New With {Key .EmpresaKey = c.Empresa, Key .ObraKey = c.Obra, Key .ChaveKey = c.Chave}).Select(Function(s) New With {.Venda = s.First.NumeroVenda, .Empresa = s.Key.EmpresaKey, .Obra = s.Key.ObraKey, .Proposta = RetornaCodigoPropostaVenda(s.Key.EmpresaKey, s.Key.ChaveKey), .Items = s.ToList}).ToList.ForEach(
              Sub(c)
 
+                 valorComissaoItensProd = ListarItensVenda(c.Empresa, c.Obra, c.Venda).Sum(Function(i) Math.Round(i.PorcentComissao_itv * i.PrecoProc_Itv * i.Qtde_Itv / 100, 2))
                  AjustarComissaoControle(c.Proposta, c.Items, integrantesTratados, ListarIntegrantesComissao(c.Proposta), valorComissaoItensProd)
 
              End Sub)

@@ -110,4 +110,53 @@ Public Class PropostasTests
 
         Assert.Equal({"C61", "E61"}, tipos.Split(";"c).OrderBy(Function(t) t))
     End Sub
+
+    <Fact>
+    Public Sub ParametroDeParcelaDeCategoriaVedadaAoContratoNormalDeShoppingERecusado()
+        ' A shopping proposal of a normal contract (0) whose installment parameter is of category 1, with no model.
+        _banco.Executar("INSERT INTO AtividadeShopping (Cod_atvs, Desc_atvs) VALUES ('A84', 'Loja')")
+        _banco.Executar("INSERT INTO FatorLocalizacaoCrd (Empresa_flc, Num_flc, Desc_flc) VALUES (84, 84, 'Corredor')")
+        _banco.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par, CategParc_par) VALUES ('S84', 'Sinal', 1)")
+        Dim shopping As New Talledex.UAU.Repositorio.PropostaShopping
+        shopping.AddNew(New Talledex.UAU.Repositorio.PropostaShoppingInfo With {.NumProp_psh = 84, .CodAtividade_psh = "A84", .ContratoCto_psh = 0, .NumLocal_psh = 84, .EmpresaFlc_psh = 84})
+        Dim parametros As New Talledex.UAU.Repositorio.PropostaLogParc
+        parametros.AddNew(New Talledex.UAU.Repositorio.PropostaLogParcInfo With {.NumProp_plp = 84, .NumParam_plp = 1, .TipoPar_plp = "S84", .NumParc_plp = 1,
+                           .CodTv_plp = "M", .IdxReaj_plp = "0", .DataParc_plp = #2024-01-10#, .DataJuros_plp = #2024-01-10#, .DataReaj_plp = #2024-01-10#})
+
+        Assert.Equal("O parâmetro das parcelas não poderá ser usado porque possui parcelas que não podem ser usadas no tipo de contrato 0 - Normal.",
+                     New Talledex.UAU.Comp.GerPropostaVenda().ValidarDadosShoppingProposta(shopping, Nothing, parametros, 5))
+    End Sub
+
+    <Fact>
+    Public Sub ReativarPropostaConfirmadaCancelaAAtivaQueDisputaAUnidade()
+        ' Proposal 85001 (confirmed, 2) is reactivated; 85002, active (1), holds the same unit and is cancelled (4).
+        _banco.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Qtde_unid, Vendido_unid) VALUES (85, 'R85', 850, 851, 1, 3)")
+        _banco.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (850, 'Casa')")
+        For Each proposta In {(85001, 2), (85002, 1)}
+            _banco.Executar($"INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven, Status_pven) VALUES ({proposta.Item1}, 85, 'R85', {proposta.Item2})")
+            _banco.Executar($"INSERT INTO PropostaItens (Empresa_pit, NumProp_pit, Prod_pit, NumPer_pit, Qtde_pit, PrecoProd_pit, Item_pit) VALUES (85, {proposta.Item1}, 850, 851, 1, 1000, '1')")
+        Next
+        Dim itens As New Talledex.UAU.Repositorio.PropostaItens
+        itens.AddNew(New Talledex.UAU.Repositorio.PropostaItensInfo With {.Empresa_pit = 85, .NumProp_pit = 85001, .Prod_pit = 850, .NumPer_pit = 851, .Qtde_pit = 1, .PrecoProd_pit = 1000, .Item_pit = "1"})
+
+        Call New Talledex.UAU.Comp.GerPropostaVenda().ReativaProposta(New Talledex.UAU.Repositorio.PropostaVendaInfo With {.NumProp_pven = 85001, .Empresa_pven = 85, .Obra_pven = "R85", .Status_pven = 2}, itens, Nothing, "ana")
+
+        Assert.Equal(4, CInt(_banco.Consultar("SELECT Status_pven FROM PropostaVenda WHERE NumProp_pven = 85002")))
+    End Sub
+
+    <Fact>
+    Public Sub CorrecaoDaComissaoParteDaComissaoDosItensDaVenda()
+        ' Sale 86 of proposal 8601: one item of 100000 at 5% (commission 5000); the member has 50% of it in one
+        ' installment (2500) and 2000 recorded, so the surcharge is 500.
+        _banco.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, ValorTot_Ven, Data_Ven) VALUES (86, 'O86', 86, 1, 100000, '2024-01-10')")
+        _banco.Executar("INSERT INTO ItensVenda (Empresa_itv, NumVend_Itv, Obra_Itv, Produto_Itv, CodPerson_Itv, PrecoProc_Itv, Qtde_Itv, PorcentComissao_itv) VALUES (86, 86, 'O86', 860, 861, 100000, 1, 5)")
+        _banco.Executar("INSERT INTO ControleComissao (Empresa_ctrc, CodPes_ctrc, Obra_ctrc, NumVend_ctrc, NumComissao_ctrc, ValComissao_ctrc, Status_ctrc) VALUES (86, 862, 'O86', 86, 1, 2000, 0)")
+        _banco.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com) VALUES ('VENDAS 86-O86', 'ana', '2024-01-10', 0, 'ana', '', 86, 'Venda gerada da proposta número 8601.')")
+        _banco.Executar("INSERT INTO PropostaComissao (NumProp_pcs, Num_pcs, CodPes_pcs, PorcComissao_pcs, ValComissao_pcs, TipoPgto_pcs) VALUES (8601, 1, 862, 50, 2500, 1)")
+        _banco.Executar("INSERT INTO PropostaComissaoParcelamento (NumProp_pcp, NumPcs_pcp, NumParcel_pcp, PorcentParcCom_pcp) VALUES (8601, 1, 1, 0)")
+
+        Assert.True(New Talledex.UAU.Comp.GerPropostaVenda().CorrigirControleComissao("86").Sucesso)
+
+        Assert.Equal(500D, CDec(_banco.Consultar("SELECT ValAcrescimo_ctrc FROM ControleComissao WHERE Empresa_ctrc = 86 AND CodPes_ctrc = 862")))
+    End Sub
 End Class
