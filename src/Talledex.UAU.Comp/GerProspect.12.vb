@@ -98,7 +98,7 @@ Partial Public Class GerProspect
                 strProspAtual = NumProsp_ptl & "-" & DDD_ptl & "-" & Fone_ptl
                 ' Rewinds the view so the scan covers every row wherever the cursor was left.
                 ' After the call the cursor sits on the matching row or at EOF.
-                If Not oProspTel.DefaultView.EOF Then oProspTel.DefaultView.MoveFirst()
+                If Not (oProspTel.DefaultView.BOF And oProspTel.DefaultView.EOF) Then oProspTel.DefaultView.MoveFirst()
 
                 While Not oProspTel.DefaultView.EOF
                     ' Stored DDD and number are re-padded to 4 and 11 digits before comparing, so

@@ -96,4 +96,17 @@ Public Class PessoasTests
         Assert.False(New Talledex.UAU.Comp.GerPessoas().GravarPessoasDoc(documento, "SEMDOC55").Sucesso)
         Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM PessoasDoc WHERE CodPes_Doc = 55250")))
     End Sub
+
+    ''' <summary>
+    ''' A phone checked against the prospect's loaded phones (004 GerProspect.ExisteTelefoneProspectAtual, ValidarTelefoneProspect's
+    ''' first check) after a check that matched none of them is still found among them.
+    ''' </summary>
+    <Fact>
+    Public Sub TelefoneDoProprioProspectAchadoDepoisDeUmaConsultaSemAcerto()
+        _banco.Executar("INSERT INTO ProspectTel (NumProsp_ptl, DDD_ptl, Fone_ptl) VALUES (89101, '62', '32289101'), (89101, '62', '32289102')")
+        Dim gerProspect As New Talledex.UAU.Comp.GerProspect()
+        Dim telefones As Talledex.UAU.Repositorio.ProspectTel = gerProspect.ConsultarTelefonePorProspect(89101)
+        Assert.False(gerProspect.ExisteTelefoneProspectAtual(telefones, 89101, "0062", "00032289109"))
+        Assert.True(gerProspect.ExisteTelefoneProspectAtual(telefones, 89101, "0062", "00032289102"))
+    End Sub
 End Class
