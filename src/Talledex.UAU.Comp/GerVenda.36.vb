@@ -536,9 +536,10 @@ Partial Public Class GerVenda
             webhookServicesClient = FabricaServicos.CriarInstanciaObjeto(Of IWebhookServicesClientCore)()
             tabelaWebhook = MetodosGerais.RetornaDataTable(dadosWebhook, "vendaDistrato")
 
-            ' The send runs on a background task and this method returns without waiting. Errors
-            ' raised while sending are not seen by the Catch below.
-            Task.Factory.StartNew(Sub() webhookServicesClient.Emitir("distrato_venda", tabelaWebhook))
+            ' The send runs on a background task and this method returns without waiting. The table
+            ' goes to the task as its state, so the Finally below does not empty it before the send.
+            ' Errors raised while sending are not seen by the Catch below.
+            Task.Factory.StartNew(Sub(tabela) webhookServicesClient.Emitir("distrato_venda", CType(tabela, DataTable)), tabelaWebhook)
             Return
         Catch
         Finally
