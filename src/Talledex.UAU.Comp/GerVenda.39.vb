@@ -69,7 +69,7 @@ Partial Public Class GerVenda
                     ' When entries differ, the last entry's CodigoNovo becomes the target.
                     codigoPessoaMaior = Dados.CodigoNovo
                     If Dados.ChavesVenda.Count > 0 Then
-                        chaveVendas.Append(Dados.ChavesVenda(0))
+                        chaveVendas.Append(If(chaveVendas.Length > 0, ",", "")).Append(Dados.ChavesVenda(0))
                     End If
 
                     'Gerando a chave para verificação de vendas
@@ -159,7 +159,7 @@ Partial Public Class GerVenda
                 .AppendLine($"INNER JOIN fn_ListEmpObrNum('{chaveVendas}',',') AS EmpObraVen ")
                 .AppendLine("   ON  EmpObraVen.Empresa = VendaHist.Empresa_vhist ")
                 .AppendLine("   AND EmpObraVen.Obra    = VendaHist.Obra_vhist    ")
-                .AppendLine("   AND EmpObraVen.Numero  = VendaHist.Num_vhist     ")
+                .AppendLine("   AND EmpObraVen.Numero  = VendaHist.NumVend_vhist ")
                 If codigosPessoaList.Count > 0 Then
                     .Append("WHERE Cliente_vhist IN (")
                     .Append(String.Join(", ", codigosPessoaList))

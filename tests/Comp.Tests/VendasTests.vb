@@ -408,4 +408,22 @@ Public Class VendasTests
         Assert.False(resultado.Sucesso)
         Assert.Contains("quanto o empreendedor responsável pelo pagamento for igual 1", resultado.Mensagem)
     End Sub
+
+    ''' <summary>
+    ''' 004 GerVenda.MontaUpdatesVendas with the complete data: the sales of every entry move to the new code, and so do
+    ''' their history rows, which are found by the sale's number (NumVend_vhist), not by their own.
+    ''' </summary>
+    <Fact>
+    Public Sub MigracaoComDadosCompletosMoveAsVendasDeCadaEntradaESeuHistorico()
+        _banco.Executar("CREATE TABLE RecebidasHist (Empresa_rec SMALLINT, Obra_Rec VARCHAR(5), NumVend_Rec INT, Cliente_Rec INT)")
+        _banco.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (3961, 'MV1', 1, 71), (3961, 'MV1', 2, 72)")
+        _banco.Executar("INSERT INTO VendaHist (Empresa_vhist, Obra_vhist, NumVend_vhist, Num_vhist, Cliente_vhist) VALUES (3961, 'MV1', 2, 3, 72)")
+        Dim entrada = Function(antigo As String, chave As String) New Talledex.UAU.Comp.GerVenda.DadosConsulta With {
+            .CodigoNovo = "90", .CodigosAntigos = New List(Of String) From {antigo}, .ChavesVenda = New List(Of String) From {chave}}
+
+        Dim gerenciador As New Talledex.UAU.Comp.GerVenda
+        Assert.True(gerenciador.MontaUpdatesVendas(New List(Of Talledex.UAU.Comp.GerVenda.DadosConsulta) From {entrada("71", "3961-MV1/1"), entrada("72", "3961-MV1/2")}, True).Sucesso)
+        Assert.Equal(2, CInt(_banco.Consultar("SELECT COUNT(*) FROM Vendas WHERE Empresa_ven = 3961 AND Cliente_Ven = 90")))
+        Assert.Equal(90, CInt(_banco.Consultar("SELECT Cliente_vhist FROM VendaHist WHERE Empresa_vhist = 3961")))
+    End Sub
 End Class
