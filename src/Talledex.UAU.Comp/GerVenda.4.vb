@@ -452,9 +452,9 @@ Partial Public Class GerVenda
 		Try
 			Dim EmpresaObraVenda As New EmpresaObraVenda
 			Dim ListaEmpresaObraVenda As New List(Of EmpresaObraVenda)
-			' Replace changes every lowercase ".xml" in the path, so "vendas.xml" becomes
-			' "vendas-Pessoas.xml". A path without a lowercase ".xml" is left unchanged.
-			CaminhoArquivo = CaminhoArquivo.Replace(".xml", "-Pessoas.xml")
+			' Only the file's own ".xml" extension, in any case, is replaced, so "vendas.XML" becomes
+			' "vendas-Pessoas.xml". A path that does not end in ".xml" is left unchanged.
+			CaminhoArquivo = System.Text.RegularExpressions.Regex.Replace(CaminhoArquivo, "\.xml$", "-Pessoas.xml", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
 			ListaEmpresaObraVenda = EmpresaObraVenda.ConverterStringParaEmpresaObraVendas(ChavesVendas)
 			' Grouping collects all sale numbers of one company and work into one item, so each
 			' group costs one query with a single IN list.

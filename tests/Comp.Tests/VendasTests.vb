@@ -426,4 +426,23 @@ Public Class VendasTests
         Assert.Equal(2, CInt(_banco.Consultar("SELECT COUNT(*) FROM Vendas WHERE Empresa_ven = 3961 AND Cliente_Ven = 90")))
         Assert.Equal(90, CInt(_banco.Consultar("SELECT Cliente_vhist FROM VendaHist WHERE Empresa_vhist = 3961")))
     End Sub
+
+    ''' <summary>
+    ''' 004 GerVenda.ExportarPessoasDaVenda: the people go to a sibling "-Pessoas.xml" file of the given path, whatever the
+    ''' case of its extension, and the given file is left as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasDaVendaVaoParaOArquivoIrmaoComExtensaoEmMaiusculas()
+        Dim pasta = IO.Path.Combine(IO.Path.GetTempPath(), "pessoas-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(pasta)
+        Try
+            IO.File.WriteAllText(IO.Path.Combine(pasta, "Vendas.XML"), "vendas")
+            Dim gerenciador As New Talledex.UAU.Comp.GerVenda
+            gerenciador.ExportarPessoasDaVenda("", IO.Path.Combine(pasta, "Vendas.XML"))
+            Assert.Equal("vendas", IO.File.ReadAllText(IO.Path.Combine(pasta, "Vendas.XML")))
+            Assert.True(IO.File.Exists(IO.Path.Combine(pasta, "Vendas-Pessoas.xml")))
+        Finally
+            IO.Directory.Delete(pasta, True)
+        End Try
+    End Sub
 End Class
