@@ -354,6 +354,7 @@ Partial Public Class GerProventoDesconto
                     .AppendLine("   WHERE   Tipo_PDFunc IN ('I', 'T') AND Fixo_PDFunc = 0  ")
                     .AppendLine(String.Format("          AND CodProvDesc_PDFunc = {0}", rubrica))
                     .AppendLine("          AND NumCapRH_PDFunc = @Funcionario")
+                    If empresa > 0 Then .AppendLine("          AND CodEmp_PDFunc = @Empresa")
                 End If
 
                 da.LoadFromSql(query.ToString, New Collections.Specialized.ListDictionary From {

@@ -222,7 +222,7 @@ Public Class FolhaTests
 
     ''' <summary>
     ''' GerProventoDesconto.SeEventoFixoEInformativoSistema for a company or an employee: the informative, not fixed
-    ''' rubric 12693 set for company 12693 and for employee 12693 counts for them alone, not for company or employee 12694.
+    ''' rubric 12693 set for company 12693 and for employee 12693 counts for them alone, not for company or employee 12694, nor for employee 12693 under company 12694.
     ''' </summary>
     <Fact>
     Public Sub RubricaInformativaDaEmpresaOuDoFuncionarioSoContaParaEle()
@@ -232,5 +232,6 @@ Public Class FolhaTests
 
         Assert.Equal({True, False, True, False}, {ger.SeEventoFixoEInformativoSistema(12693, 12693, 0), ger.SeEventoFixoEInformativoSistema(12693, 12694, 0),
                                                   ger.SeEventoFixoEInformativoSistema(12693, 12693, 12693), ger.SeEventoFixoEInformativoSistema(12693, 12693, 12694)})
+        Assert.False(ger.SeEventoFixoEInformativoSistema(12693, 12694, 12693))
     End Sub
 End Class
